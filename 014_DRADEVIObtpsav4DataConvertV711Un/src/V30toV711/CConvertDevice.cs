@@ -1,6 +1,5 @@
 using DRADEVIO.bt.psa.v3.DataObjectV30;
 using DRADEVIO.bt.psa.v3.DataObjectV30.Device;
-using DRADEVIO.bt.psa.v4.DataObjectV711.Device.UserAuth.ToElement;
 using DRADEVIO.bt.psa.v4.DataObjectV711;
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;
 using DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV711.Address;

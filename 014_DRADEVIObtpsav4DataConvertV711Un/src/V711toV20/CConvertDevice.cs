@@ -1,4 +1,4 @@
-using DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV23;
+using V30toV23 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23;
 using DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV30;
 using DRADEVIO.bt.psa.v4.DataObjectV711;
 

@@ -1,24 +1,12 @@
 using System;
-using DRADEVIO.bt.psa.v4.DataConvertV31.UnityToUnity.V34toV31;
-using DRADEVIO.bt.psa.v4.DataConvertV32.UnityToUnity.V32toV31;
-using DRADEVIO.bt.psa.v4.DataConvertV40.UnityToUnity.V40toV34;
-using DRADEVIO.bt.psa.v4.DataConvertV41.CommonOperation.CommonOperation;
-using DRADEVIO.bt.psa.v4.DataConvertV41.Device_Local.V41toV34.Shortcut;
 using DRADEVIO.bt.psa.v4.DataConvertV41.UnityToUnity.V41toV34;
-using DRADEVIO.bt.psa.v4.DataConvertV401.CommonOperation.CommonOperation;
-using DRADEVIO.bt.psa.PSAException;
 
-using ContextV34 = DRADEVIO.bt.psa.v4.DataObjectV34.Context;
 using DeviceV34 = DRADEVIO.bt.psa.v4.DataObjectV34.Device;
 using sourceDeviceV711 = DRADEVIO.bt.psa.v4.DataObjectV711.Device;
-using ResourceV34 = DRADEVIO.bt.psa.v4.DataObjectV34.Resource;
 using destDeviceV711 = DRADEVIO.bt.psa.v4.DataObjectV711.Device;
-using DRADEVIO.bt.psa.v4.DataObjectV711.Register;
 using DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common;
-using DRADEVIO.bt.psa.v4.DataObjectV711.Device.List;
 
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;
-using DRADEVIO.bt.psa.v1.Logger;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV34
 {

@@ -5,7 +5,6 @@ using AbbrBaseOP = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Address;
 
 using AbbrKN = DRADEVIO.bt.psa.v4.DataObjectV77.Device.Address;
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;
-using DRADEVIO.bt.psa.v4.DataObjectV77.Device.User;
 using DRADEVIO.bt.psa.v4.DataObjectV77.Device;
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppData;
 

@@ -1,4 +1,4 @@
-using DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine;
+using static DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.AllToMonochrom.Common
 {
@@ -16,22 +16,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.AllToMonochrom.Common
 			// Unknown rather than pass through.
 			switch (objEditFlag)
 			{
-				case EEditFlag.ModifyAll:
-					return EEditFlag.ModifyAll;
-				case EEditFlag.ReadOnly:
-					return EEditFlag.ReadOnly;
-				case EEditFlag.Overwrite:
-					return EEditFlag.Overwrite;
-				case EEditFlag.Lock:
-					return EEditFlag.Lock;
-				case EEditFlag.Edit:
-					return EEditFlag.Edit;
-				case EEditFlag.ReadOnlyForAll:
-					return EEditFlag.ReadOnlyForAll;
-				case EEditFlag.Hidden:
-					return EEditFlag.Hidden;
+				case EEditFlag.Modified:
+					return EEditFlag.Modified;
+				case EEditFlag.Registered:
+					return EEditFlag.Registered;
 				default:
-					return EEditFlag.Unknown;
+					return EEditFlag.Registered;
 			}
         }
 

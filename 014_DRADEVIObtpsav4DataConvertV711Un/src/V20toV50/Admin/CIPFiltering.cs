@@ -3,7 +3,7 @@ using CFilteringAddressRangeOld = DRADEVIO.bt.psa.v2.DataObject.Device.AdminSett
 using CFilteringAddressRange = DRADEVIO.bt.psa.v4.DataObjectV50.Device.AdminSetting.Network.Parameter.CFilteringAddressRange;
 using CIPFilteringNew = DRADEVIO.bt.psa.v4.DataObjectV50.Device.AdminSetting.Network.CIPFiltering;
 
-using DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine;
+using static DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine;
 
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V20toV50.Admin

@@ -1,4 +1,4 @@
-using DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine;
+using static DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine;
 using EEditFlagOld = DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V20toV50.Common
@@ -17,7 +17,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V20toV50.Common
         {
             // objEditFlag is ignored. Every old edit flag, whatever its value, becomes Overwrite
             // in the new format.
-            return EEditFlag.Overwrite;
+            return EEditFlag.Modified;
         }
     }
 }

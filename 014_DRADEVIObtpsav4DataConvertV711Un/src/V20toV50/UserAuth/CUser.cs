@@ -5,28 +5,15 @@ using DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV50.UserAuth;
 using CUserInfoOld = DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.CUserInfo;
 using CUserInfoCollectionOld = DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.CUserInfoCollection;
 using CAuthUserSettingOld = DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.Parameter.CAuthUserSetting;
-using CExternalCounterUserSettingOld = DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.Parameter.CExternalCounterUserSetting;
-using CIcCardUserSettingOld = DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.Parameter.CIcCardUserSetting;
-using CBluetoothUserSettingOld = DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.Parameter.CBluetoothUserSetting;
-using CEditIdUserSettingOld = DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.Parameter.CEditIdUserSetting;
-using CPIDUserSettingOld = DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.Parameter.CPIDUserSetting;
-using CExternalSystemSettingOld = DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.Parameter.CExternalSystemSetting;
 using CUserInfo = DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.CUserInfo;
 using CUserInfoCollection = DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.CUserInfoCollection;
 using CAuthUserSetting = DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CAuthUserSetting;
-using CExternalCounterUserSetting = DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CExternalCounterUserSetting;
-using CIcCardUserSetting = DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CIcCardUserSetting;
-using CBluetoothUserSetting = DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CBluetoothUserSetting;
-using CEditIdUserSetting = DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CEditIdUserSetting;
-using CPIDUserSetting = DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CPIDUserSetting;
-using CExternalSystemSetting = DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CExternalSystemSetting;
 using CTypeCounter = DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CTypeCounter;
 using CSizeCounter = DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CSizeCounter;
 
 
 using CTypeCounterOld = DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.Parameter.CTypeCounter;
 using CSizeCounterOld = DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.Parameter.CSizeCounter;
-using CExtFuncCounterCollectionOld = DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.Parameter.CExtFuncCounterCollection;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V20toV50.UserAuth
 {

@@ -16,7 +16,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV20.Address
             // Address book short entries pass through the V2.3 layout: V3.x to V2.3, then V2.3 to
             // V2.0.
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.CreateCollection(
-                            DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(sourceList));
+                            DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(sourceList));
         }
 
         /// <summary>
@@ -34,7 +34,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV20.Address
             // The full V2.3 collection is built first and only then moved into destList starting
             // at intStartIndex.
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.MoveCollection(
-                            DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(sourceList),
+                            DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(sourceList),
                             ref destList,
                             intStartIndex);
         }
@@ -54,7 +54,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV20.Address
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.Address.CAbbr sourceWork = null;
 
             // Only the V2.3-to-V2.0 step receives the caller's dest by ref.
-            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.ConvertItem(DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV23.Address.CAbbr.ConvertItem(source, ref sourceWork), ref dest);
+            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.ConvertItem(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.ConvertItem(source, ref sourceWork), ref dest);
         }
 
     }

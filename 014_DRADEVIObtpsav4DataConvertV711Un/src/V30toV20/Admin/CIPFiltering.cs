@@ -21,7 +21,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV20.Admin
             // step gets the caller's dest.
             return
                 DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertItem(
-                            DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertItem(
+                            DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertItem(
                                 source, ref sourceWork), ref dest);
         }
 
@@ -36,7 +36,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV20.Admin
             // to V2.0.
             return
                 DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertList(
-                            DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertList(sourceList));
+                            DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertList(sourceList));
         }
     }
 }

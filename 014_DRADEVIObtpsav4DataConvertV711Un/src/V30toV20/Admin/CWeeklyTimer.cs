@@ -17,7 +17,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV20.Admin
             // value.
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.CWeeklyTimer sourceWork = null;
             // Holds the V2.3 result so that dest can be prepared before the second step runs.
-            DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.CWeeklyTimer destWork = DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertItem(source, ref sourceWork);
+            DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.CWeeklyTimer destWork = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertItem(source, ref sourceWork);
             // Unlike the user and track converters, a null dest is replaced here with a new V2.0
             // object, so the second step always gets a non-null target, and the caller sees it
             // through ref.
@@ -35,7 +35,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV20.Admin
         {
             // The collection goes from V3.x to V2.3 and then to V2.0 in one expression, with no
             // target collection supplied.
-            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CWeeklyTimer.ConvertList(DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertList(sourceList));
+            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CWeeklyTimer.ConvertList(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertList(sourceList));
         }
 
         /// <summary>
@@ -48,7 +48,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV20.Admin
         {
             // Null on entry. The V2.3 lunch time is taken from the first step's return value.
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.Parameter.CLunchTime sourceWork = null;
-            DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.Parameter.CLunchTime destWork = DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertLunchTime(source, ref sourceWork);
+            DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.Parameter.CLunchTime destWork = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertLunchTime(source, ref sourceWork);
             // A null dest is replaced with a new V2.0 object before the second step, so the caller
             // receives it through ref.
             if (dest == null) dest = new DRADEVIO.bt.psa.v2.DataObject.Device.AdminSetting.Permanent.Parameter.CLunchTime();
@@ -66,7 +66,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV20.Admin
         {
             // Null on entry. destWork, not this local, carries the V2.3 overtime data.
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.Parameter.COverTime sourceWork = null;
-            DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.Parameter.COverTime destWork = DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertOverTime(source, ref sourceWork);
+            DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.Parameter.COverTime destWork = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertOverTime(source, ref sourceWork);
             // A null dest is created here, matching the other weekly timer methods.
             if (dest == null) dest = new DRADEVIO.bt.psa.v2.DataObject.Device.AdminSetting.Permanent.Parameter.COverTime();
             // Fills dest from the V2.3 overtime intermediate.

@@ -17,7 +17,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV20.UserAuth
             // The V3.x-to-V2.3 result feeds straight into the V2.3-to-V2.0 converter, so a V2.0
             // field can only carry what survives the V2.3 layout.
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.CreateCollection(
-                        DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(sourceList));
+                        DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(sourceList));
         }
 
         /// <summary>
@@ -36,7 +36,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV20.UserAuth
             // moved into destList from intStartIndex. The returned int is whatever the
             // V2.3-to-V2.0 MoveCollection returns.
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.MoveCollection(
-                                DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(sourceList),
+                                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(sourceList),
                                 ref destList,
                                 intStartIndex);
         }
@@ -53,7 +53,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV20.UserAuth
             // The first step gets null as its output object, so no existing V2.3 record is reused.
             // Only the caller's dest is passed on to the second step.
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertItem(
-                        DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertItem(source, null)
+                        DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertItem(source, null)
                         , dest);
         }
 
@@ -72,7 +72,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV20.UserAuth
 
             // The caller's dest is passed by ref only to the V2.3-to-V2.0 step, so any replacement
             // that step makes is seen by the caller.
-            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTrackSetting(DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTrackSetting(source, ref sourceWork), ref dest);
+            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTrackSetting(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTrackSetting(source, ref sourceWork), ref dest);
         }
 
         /// <summary>
@@ -90,7 +90,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV20.UserAuth
 
             // Chains V3.x to V2.3 and then V2.3 to V2.0. dest is handed by ref only to the last
             // step.
-            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTypeCounter(DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTypeCounter(source, ref sourceWork), ref dest);
+            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTypeCounter(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTypeCounter(source, ref sourceWork), ref dest);
         }
 
         /// <summary>
@@ -108,7 +108,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV20.UserAuth
 
             // The same two-step chain as the other counters; dest reaches only the V2.3-to-V2.0
             // converter.
-            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertSizeCounter(DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertSizeCounter(source, ref sourceWork), ref dest);
+            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertSizeCounter(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertSizeCounter(source, ref sourceWork), ref dest);
         }
 
     }

@@ -17,7 +17,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV20.UserAuth
             // The whole V3.x collection is first turned into a V2.3 collection, and that result is
             // then turned into V2.0.
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.CreateCollection(
-                        DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(sourceList));
+                        DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(sourceList));
         }
 
         /// <summary>
@@ -35,7 +35,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV20.UserAuth
             // The intermediate V2.3 collection is built in full before anything is moved into
             // destList at intStartIndex.
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.MoveCollection(
-                                DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(sourceList),
+                                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(sourceList),
                                 ref destList,
                                 intStartIndex);
         }
@@ -52,7 +52,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV20.UserAuth
             // Passes null as the V2.3 output, so the first step cannot write into any earlier
             // object. dest goes only to the second step.
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertItem(
-                        DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV23.UserAuth.CUser.ConvertItem(source, null)
+                        DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertItem(source, null)
                         , dest);
         }
 
@@ -70,7 +70,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV20.UserAuth
 
             // V3.x to V2.3, then V2.3 to V2.0. A replacement of dest made by the last step flows
             // back through ref.
-            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertAuthUserSetting(DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV23.UserAuth.CUser.ConvertAuthUserSetting(source, ref sourceWork), ref dest);
+            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertAuthUserSetting(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertAuthUserSetting(source, ref sourceWork), ref dest);
         }
 
         /// <summary>
@@ -86,7 +86,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV20.UserAuth
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CTypeCounter sourceWork = null;
 
             // Chains the two version converters. Only the final step sees the caller's dest.
-            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertTypeCounter(DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV23.UserAuth.CUser.ConvertTypeCounter(source, ref sourceWork), ref dest);
+            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertTypeCounter(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertTypeCounter(source, ref sourceWork), ref dest);
         }
 
         /// <summary>
@@ -103,7 +103,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV20.UserAuth
 
             // A two-step size counter conversion through V2.3. dest is passed by ref to the
             // V2.3-to-V2.0 step only.
-            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertSizeCounter(DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV23.UserAuth.CUser.ConvertSizeCounter(source, ref sourceWork), ref dest);
+            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertSizeCounter(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertSizeCounter(source, ref sourceWork), ref dest);
         }
     }
 }

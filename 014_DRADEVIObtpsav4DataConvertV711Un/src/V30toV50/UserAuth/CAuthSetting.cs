@@ -367,9 +367,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV50.UserAuth
 		/// </summary>
 		private static void SetEditFlag(ref CEnumDefine.EEditFlag enmEditFlag)
 		{
-			if (enmEditFlag == CEnumDefine.EEditFlag.del)
+			if (enmEditFlag == CEnumDefine.EEditFlag.Deleted)
 			{
-				enmEditFlag = CEnumDefine.EEditFlag.None;
+				enmEditFlag = CEnumDefine.EEditFlag.Registered;
 			}
 		}
 	}

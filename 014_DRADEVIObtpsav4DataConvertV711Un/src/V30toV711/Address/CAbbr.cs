@@ -61,7 +61,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV711.Address
                     DataObjectV711.Device.Common.CEnumDefine.EEditFlag TargetEditFlag = tmpDestList[i].EditFlag;
                     // Only destinations flagged Add or DepartmentEdit are open to being
                     // overwritten by source entries.
-                    if (TargetEditFlag == CEnumDefine.EEditFlag.Add || TargetEditFlag == CEnumDefine.EEditFlag.DepartmentEdit)
+                    if (TargetEditFlag == CEnumDefine.EEditFlag.Appended || TargetEditFlag == CEnumDefine.EEditFlag.Modified)
                     {
                         // 配列のサイズ数を変更する
                         int[] WkDestIndex = destIndex;
@@ -90,7 +90,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV711.Address
                         DataObjectV30.Device.Common.CEnumDefine.EEditFlag enumEdit = source.EditFlag;
 
                         // ソースの編集フラグが、NO、UNREGISTED、Addの場合
-                        if (enumEdit == DataObjectV30.Device.Common.CEnumDefine.EEditFlag.No || enumEdit == DataObjectV30.Device.Common.CEnumDefine.EEditFlag.UnRegistered || enumEdit == DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add)
+                        if (enumEdit == DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered || enumEdit == DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered || enumEdit == DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended)
                         {
                             if (IsEnableSendMode(source))
                             {
@@ -117,9 +117,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV711.Address
             // SMB, SME and SMI destinations are rejected; every other send mode, including any
             // added later, is accepted.
             DataObjectV30.Device.Common.CEnumDefine.SendModeType MyCEnum = source.WhatIsMySendMode();
-            if (MyCEnum == DataObjectV30.Device.Common.CEnumDefine.SendModeType.SMB ||
-                MyCEnum == DataObjectV30.Device.Common.CEnumDefine.SendModeType.SME ||
-                MyCEnum == DataObjectV30.Device.Common.CEnumDefine.SendModeType.SMI)
+            if (MyCEnum == DataObjectV30.Device.Common.CEnumDefine.SendModeType.Smb ||
+                MyCEnum == DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                MyCEnum == DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered)
 
             {
                 return false;

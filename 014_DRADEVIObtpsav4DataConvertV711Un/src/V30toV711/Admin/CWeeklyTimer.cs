@@ -44,10 +44,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV711.Admin
             }
 
             //昼休みタイマー
-            v4AdminWeeklyTimer.LunchTime = ConvertLunchTime(source.LunchTime, ref v4AdminWeeklyTimer.LunchTime);
+            { var refLunchTime = v4AdminWeeklyTimer.LunchTime; v4AdminWeeklyTimer.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); v4AdminWeeklyTimer.LunchTime = refLunchTime; }
 
             //残業モード
-            v4AdminWeeklyTimer.OverTime = ConvertOverTime(source.OverTime, ref v4AdminWeeklyTimer.OverTime);
+            { var refOverTime = v4AdminWeeklyTimer.OverTime; v4AdminWeeklyTimer.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); v4AdminWeeklyTimer.OverTime = refOverTime; }
 
             //タイマー機器
             DataObjectV711.Device.AdminSetting.Permanent.Parameter.CPermission v4AdminPermission = v4AdminWeeklyTimer.Permission;

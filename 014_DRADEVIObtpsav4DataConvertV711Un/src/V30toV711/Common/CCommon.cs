@@ -19,24 +19,18 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV711.Common
             // added to the older enum later, falls through to UnRegistered rather than failing.
             switch (objEditFlag)
             {
-                case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add:
-                    return DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Add;
-                case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete:
-                    return DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Delete;
-                case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DepartmentEdit:
-                    return DataObjectV711.Device.Common.CEnumDefine.EEditFlag.DepartmentEdit;
-                case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DepartmentEditForPassword:
-                    return DataObjectV711.Device.Common.CEnumDefine.EEditFlag.DepartmentEditForPassword;
-                case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Edit:
-                    return DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Edit;
-                case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.EditForPassword:
-                    return DataObjectV711.Device.Common.CEnumDefine.EEditFlag.EditForPassword;
-                case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.No:
-                    return DataObjectV711.Device.Common.CEnumDefine.EEditFlag.No;
+                case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended:
+                    return DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended;
+                case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                    return DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Deleted;
+                case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified:
+                    return DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified;
+                case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered:
+                    return DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Registered;
                 // UnRegistered is the fallback, so a missing case silently changes an entry's
                 // state instead of raising an error.
                 default:
-                    return DataObjectV711.Device.Common.CEnumDefine.EEditFlag.UnRegistered;
+                    return DataObjectV711.Device.Common.CEnumDefine.EEditFlag.NotRegistered;
             }
         }
 

@@ -1,5 +1,4 @@
 using DRADEVIO.bt.psa.v3.BackupV30.MfpData.DeviceManagement;
-using DRADEVIO.bt.psa.v4.BackupV711.Maintenance;
 using DRADEVIO.bt.psa.v4.BackupV711.MfpData.DeviceManagement;
 using DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV711.Common;
 

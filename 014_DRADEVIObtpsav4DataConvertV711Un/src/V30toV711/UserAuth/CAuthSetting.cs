@@ -3,7 +3,7 @@ using System.Linq;
 using DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV711.Common;
 using DRADEVIO.bt.psa.v4.DataObjectV711.Device.UserAuth.Parameter;
 using DRADEVIO.bt.psa.v4.DataObjectV711.Device.UserAuth;
-using DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine;
+using static DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV711.UserAuth
 {
@@ -388,14 +388,14 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV711.UserAuth
                     dest.ServerName = source.ActiveDirectoryDomain;
                     dest.ServerType = "ActiveDirectory";
                     dest.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-                    SetEditFlag(ref dest.EditFlag);
+                    { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
                     break;
 
                 case "Nds":
                     // The Nds entry is marked as not registered and carries no name, type or
                     // Index.
                     dest.IsEntryInfo = false;
-                    SetEditFlag(ref dest.EditFlag);
+                    { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
                     break;
 
                 case "Ntlm":
@@ -404,7 +404,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV711.UserAuth
                     dest.ServerType = "Ntlm";
                     dest.ServerName = source.NtlmDomain;
                     dest.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                    SetEditFlag(ref dest.EditFlag);
+                    { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
                     break;
             }
 
@@ -431,7 +431,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV711.UserAuth
             };
             // EditFlag is passed by ref, so it must be a field, not a property, for this call to
             // compile.
-            SetEditFlag(ref dest.EditFlag);
+            { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
 
             return dest;
         }
@@ -443,9 +443,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV711.UserAuth
         private static void SetEditFlag(ref EEditFlag enmEditFlag)
         {
             // Only Override is changed, to Published; every other edit flag is kept as it is.
-            if (enmEditFlag == EEditFlag.Override)
+            if (enmEditFlag == EEditFlag.Registered)
             {
-                enmEditFlag = EEditFlag.Published;
+                enmEditFlag = EEditFlag.Registered;
             }
         }
 

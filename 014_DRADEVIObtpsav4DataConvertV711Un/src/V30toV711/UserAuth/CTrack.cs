@@ -61,7 +61,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV711.UserAuth
             for (i = intStartIndex; i <= oReturnList.Count - 1; i++)
             {
                 DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag emFlag = oReturnList[i].EditFlag;
-                if (emFlag == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Insert || emFlag == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Update)
+                if (emFlag == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended || emFlag == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified)
                 {
                     int[] tmpAry1 = intCountIndex;
                     intCountIndex = new int[intChkCount + 1];
@@ -86,7 +86,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV711.UserAuth
                 foreach (DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CTrackInfo oSource in sourceList)
                 {
                     DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag emFlag = oSource.EditFlag;
-                    if (emFlag == DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None || emFlag == DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Insert || emFlag == DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Update)
+                    if (emFlag == DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered || emFlag == DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended || emFlag == DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified)
                     {
                         ConvertItem(oSource, oReturnList[intCountIndex[intWCount]]);
                         intWCount++;

@@ -43,10 +43,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V31toV711.Admin
             }
 
             //スケジュール自動運転設定-昼休み時間
-            oWeeklyTimer.LunchTime = ConvertLunchTime(source.LunchTime, ref oWeeklyTimer.LunchTime);
+            { var refLunchTime = oWeeklyTimer.LunchTime; oWeeklyTimer.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); oWeeklyTimer.LunchTime = refLunchTime; }
 
             //残業時の設定
-            oWeeklyTimer.OverTime = ConvertOverTime(source.OverTime, ref oWeeklyTimer.OverTime);
+            { var refOverTime = oWeeklyTimer.OverTime; oWeeklyTimer.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); oWeeklyTimer.OverTime = refOverTime; }
 
             //使用制限
             BaseV71b.CPermission oPermission = oWeeklyTimer.Permission;

@@ -1,14 +1,8 @@
 using System;
 using BaseV71j = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CCommonTimeAccessValue;
 using BaseV71t = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine;
-using BaseV71e = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Job;
-using BaseV71c = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Job.Config;
-using BaseV71a = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Job.Log;
-using BaseV71d = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Machine;
-using BaseV71f = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Machine.Parameter;
 using BaseV71b = DRADEVIO.bt.psa.v4.DataObjectV711.Device.UserAuth.Parameter;
 using BaseV31b = DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.Parameter;
-using BaseV31f = DRADEVIO.bt.psa.v3.DataObjectV31.Device.Machine.Parameter;
 using BaseV31t = DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine;
 
 
@@ -29,23 +23,15 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V31toV711.Common
             // Every known flag maps to the flag of the same name.
             switch (objEditFlag)
             {
-                case BaseV31t.EEditFlag.Overwrite:
-                    return BaseV71t.EEditFlag.Overwrite;
-                case BaseV31t.EEditFlag.Original:
-                    return BaseV71t.EEditFlag.Original;
-                case BaseV31t.EEditFlag.Create:
-                    return BaseV71t.EEditFlag.Create;
-                case BaseV31t.EEditFlag.Rewrite:
-                    return BaseV71t.EEditFlag.Rewrite;
-                case BaseV31t.EEditFlag.Modify:
-                    return BaseV71t.EEditFlag.Modify;
-                case BaseV31t.EEditFlag.Merge:
-                    return BaseV71t.EEditFlag.Merge;
-                case BaseV31t.EEditFlag.Question:
-                    return BaseV71t.EEditFlag.Question;
+                case BaseV31t.EEditFlag.Modified:
+                    return BaseV71t.EEditFlag.Modified;
+                case BaseV31t.EEditFlag.Registered:
+                    return BaseV71t.EEditFlag.Registered;
+                case BaseV31t.EEditFlag.Appended:
+                    return BaseV71t.EEditFlag.Appended;
                 // Unknown values fall back to Rewrite, which MoveCollection treats as an entry to
                 // convert.
-                default: return BaseV71t.EEditFlag.Rewrite;
+                default: return BaseV71t.EEditFlag.Registered;
             }
         }
 

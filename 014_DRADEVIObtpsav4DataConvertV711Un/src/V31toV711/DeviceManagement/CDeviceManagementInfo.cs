@@ -1,13 +1,7 @@
 using BaseV71j = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CCommonTimeAccessValue;
 using BaseV71t = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine;
-using BaseV71e = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Job;
-using BaseV71c = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Job.Config;
-using BaseV71a = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Job.Log;
-using BaseV71d = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Machine;
-using BaseV71f = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Machine.Parameter;
 using BaseV71s = DRADEVIO.bt.psa.v4.DataObjectV711.Device.UserAuth;
 using BaseV71b = DRADEVIO.bt.psa.v4.DataObjectV711.Device.UserAuth.Parameter;
-using BaseV31f = DRADEVIO.bt.psa.v3.DataObjectV31.Device.Machine;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V31toV711.DeviceManagement
 {

@@ -400,11 +400,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V31toV711.UserAuth
                     destAuthInfo.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
                     // The entry is created fresh, so the flag may still be New. It is then moved
                     // to Through.
-                    SetEditFlag(ref destAuthInfo.EditFlag);
+                    { var refEditFlag = destAuthInfo.EditFlag; SetEditFlag(ref refEditFlag); destAuthInfo.EditFlag = refEditFlag; }
                     break;
                 case "Nds":
                     destAuthInfo.IsEntryInfo = false;
-                    SetEditFlag(ref destAuthInfo.EditFlag);
+                    { var refEditFlag = destAuthInfo.EditFlag; SetEditFlag(ref refEditFlag); destAuthInfo.EditFlag = refEditFlag; }
                     break;
                 case "Ntlm":
                     destAuthInfo.Index = "1";
@@ -412,7 +412,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V31toV711.UserAuth
                     destAuthInfo.ServerType = "Ntlm";
                     destAuthInfo.ServerName = source.NtlmDomain;
                     destAuthInfo.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                    SetEditFlag(ref destAuthInfo.EditFlag);
+                    { var refEditFlag = destAuthInfo.EditFlag; SetEditFlag(ref refEditFlag); destAuthInfo.EditFlag = refEditFlag; }
                     break;
             }
 
@@ -435,7 +435,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V31toV711.UserAuth
             destAuthInfo.ServerType = "ActiveDirectory";
             destAuthInfo.ServerName = source.ActiveDirectoryDomain;
             destAuthInfo.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-            SetEditFlag(ref destAuthInfo.EditFlag);
+            { var refEditFlag = destAuthInfo.EditFlag; SetEditFlag(ref refEditFlag); destAuthInfo.EditFlag = refEditFlag; }
 
             return destAuthInfo;
         }
@@ -447,9 +447,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V31toV711.UserAuth
         private static void SetEditFlag(ref CommonDefineV711.EEditFlag enmEditFlag)
         {
             // Only New is changed. Any other flag is left as it is.
-            if (enmEditFlag == CommonDefineV711.EEditFlag.New)
+            if (enmEditFlag == CommonDefineV711.EEditFlag.Appended)
             {
-                enmEditFlag = CommonDefineV711.EEditFlag.Through;
+                enmEditFlag = CommonDefineV711.EEditFlag.Registered;
             }
         }
     }

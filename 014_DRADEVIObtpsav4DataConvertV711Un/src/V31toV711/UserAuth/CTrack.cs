@@ -65,7 +65,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V31toV711.UserAuth
                     switch (destCollection[i].EditFlag)
                     {
                         case CommonDefineV711.EEditFlag.Modified: //修正
-                        case CommonDefineV711.EEditFlag.New: //新規
+                        case CommonDefineV711.EEditFlag.Appended: //新規
                             // The index array grows by one slot for each match, copying the old
                             // contents over. Example: after matches at 3 and 5 it holds {3, 5}.
                             int[] arTemp = arMove;
@@ -87,9 +87,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V31toV711.UserAuth
                         //何もしない、修正、新規の場合のみ変換
                         switch (srcItem.EditFlag)
                         {
-                            case CommonDefineV31.EEditFlag.Through: //無変更
+                            case CommonDefineV31.EEditFlag.Registered: //無変更
                             case CommonDefineV31.EEditFlag.Modified: //修正
-                            case CommonDefineV31.EEditFlag.New: //新規
+                            case CommonDefineV31.EEditFlag.Appended: //新規
                                 // Source items are matched in order to the recorded positions.
                                 // This needs no more convertible source items than recorded
                                 // positions, or arMove runs out of range.

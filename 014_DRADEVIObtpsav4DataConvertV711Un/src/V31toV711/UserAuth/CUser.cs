@@ -1,10 +1,6 @@
 using System;
 using BaseV71j = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CCommonTimeAccessValue;
 using BaseV71t = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine;
-using BaseV71e = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Job;
-using BaseV71c = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Job.Config;
-using BaseV71a = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Job.Log;
-using BaseV71d = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Machine;
 using BaseV71s = DRADEVIO.bt.psa.v4.DataObjectV711.Device.UserAuth;
 using BaseV71b = DRADEVIO.bt.psa.v4.DataObjectV711.Device.UserAuth.Parameter;
 using BaseV31a = DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth;
@@ -69,7 +65,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V31toV711.UserAuth
 
                     // Only Create and Modify slots may be overwritten; all other dest entries keep
                     // their data.
-                    if (enumEditFlag == BaseV71t.EEditFlag.Create || enumEditFlag == BaseV71t.EEditFlag.Modify)
+                    if (enumEditFlag == BaseV71t.EEditFlag.Appended || enumEditFlag == BaseV71t.EEditFlag.Modified)
                     {
                         Int32[] IntIndexTemp = intIndex;
                         intIndex = new int[intEditCount + 1];
@@ -95,8 +91,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V31toV711.UserAuth
                         BaseV31t.EEditFlag enumEiteFlag = oUserInfo.EditFlag;
 
                         //ORIGINAL・OVERWRITE・REWRITEの場合のみ
-                        if (enumEiteFlag == BaseV31t.EEditFlag.Original || enumEiteFlag == BaseV31t.EEditFlag.Overwrite
-                            || enumEiteFlag == BaseV31t.EEditFlag.Rewrite)
+                        if (enumEiteFlag == BaseV31t.EEditFlag.Registered || enumEiteFlag == BaseV31t.EEditFlag.Modified
+                            || enumEiteFlag == BaseV31t.EEditFlag.Registered)
                         {
                             //ユーザー情報コレクションを変換
                             ConvertItem(oUserInfo, oV71UserInfoList[intIndex[intConvCount]], oAppOption);

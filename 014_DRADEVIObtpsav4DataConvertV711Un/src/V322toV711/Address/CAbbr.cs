@@ -70,8 +70,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.Address
                 {
                     switch ((int)dataDestList[i].EditFlag)
                     {
-                        case (int)CEnumDefine.EEditFlag.Amendment:
-                        case (int)CEnumDefine.EEditFlag.CanceledAddition:
+                        case (int)CEnumDefine.EEditFlag.Registered:
+                        case (int)CEnumDefine.EEditFlag.Appended:
                             // The index array grows by one element for each matching slot.
                             Array.Resize(ref intIndex, intCount + 1);
                             intIndex[intCount] = i;
@@ -87,9 +87,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.Address
                     {
                         switch ((int)source.EditFlag)
                         {
-                            case (int)SourceEnumDefine.EEditFlag.Unknown:
-                            case (int)SourceEnumDefine.EEditFlag.Addition:
-                            case (int)SourceEnumDefine.EEditFlag.Deletion:
+                            case (int)SourceEnumDefine.EEditFlag.Registered:
+                            case (int)SourceEnumDefine.EEditFlag.Appended:
+                            case (int)SourceEnumDefine.EEditFlag.Deleted:
 
                                 // 送信モードでないものは送信をせず、データ件数を減らす
                                 if (IsEnableSendMode(source))
@@ -124,9 +124,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.Address
         {
             // These three send modes are excluded from conversion. Every other mode is converted.
             SendModeType type = source.WhatIsMySendMode();
-            if ((type == SendModeType.ExternalIP)
-                || (type == SendModeType.Wsd)
-                || (type == SendModeType.RemoteSet))
+            if ((type == SendModeType.NotRegistered)
+                || (type == SendModeType.NotRegistered)
+                || (type == SendModeType.NotRegistered))
             {
                 return false;
             }

@@ -43,8 +43,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.Admin
             }
             // dest's own LunchTime is passed by ref. It is filled in place, or created when null,
             // and then assigned back.
-            dataDest.LunchTime = ConvertLunchTime(source.LunchTime, ref dataDest.LunchTime);
-            dataDest.OverTime = ConvertOverTime(source.OverTime, ref dataDest.OverTime);
+            { var refLunchTime = dataDest.LunchTime; dataDest.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); dataDest.LunchTime = refLunchTime; }
+            { var refOverTime = dataDest.OverTime; dataDest.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); dataDest.OverTime = refOverTime; }
 
             // Permission is written through the reference on dest, so it must already exist on the
             // destination object.

@@ -19,31 +19,23 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.Common
             // listed falls through to Deletion.
             switch (objEditFlag)
             {
-                case SourceEnumDefine.EEditFlag.Addition:
-                    return (CEnumDefine.EEditFlag.Addition);
+                case SourceEnumDefine.EEditFlag.Appended:
+                    return (CEnumDefine.EEditFlag.Appended);
 
-                case SourceEnumDefine.EEditFlag.Unknown:
-                    return (CEnumDefine.EEditFlag.Unknown);
+                case SourceEnumDefine.EEditFlag.Registered:
+                    return (CEnumDefine.EEditFlag.Registered);
 
-                case SourceEnumDefine.EEditFlag.Amendment:
-                    return (CEnumDefine.EEditFlag.Amendment);
 
-                case SourceEnumDefine.EEditFlag.Deletion:
-                    return (CEnumDefine.EEditFlag.Deletion);
+                case SourceEnumDefine.EEditFlag.Deleted:
+                    return (CEnumDefine.EEditFlag.Deleted);
 
-                case SourceEnumDefine.EEditFlag.CanceledAddition:
-                    return (CEnumDefine.EEditFlag.CanceledAddition);
 
-                case SourceEnumDefine.EEditFlag.CanceledAmendment:
-                    return (CEnumDefine.EEditFlag.CanceledAmendment);
 
-                case SourceEnumDefine.EEditFlag.CanceledDeletion:
-                    return (CEnumDefine.EEditFlag.CanceledDeletion);
 
                 // An unrecognised source flag becomes Deletion rather than throwing, so the entry
                 // is still converted.
                 default:
-                    return (CEnumDefine.EEditFlag.Deletion);
+                    return (CEnumDefine.EEditFlag.Deleted);
             }
         }
 

@@ -312,12 +312,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.UserAuth
 				serverInfo.ServerName = source.ActiveDirectoryDomain;
 				serverInfo.ServerType = "ActiveDirectory";
 				serverInfo.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-				DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.UserAuth.CAuthSetting.SetEditFlag(ref serverInfo.EditFlag);
+				{ var refEditFlag = serverInfo.EditFlag; DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.UserAuth.CAuthSetting.SetEditFlag(ref refEditFlag); serverInfo.EditFlag = refEditFlag; }
 			}
 			else if (serverType == "Nds")
 			{
 				serverInfo.IsEntryInfo = false;
-				DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.UserAuth.CAuthSetting.SetEditFlag(ref serverInfo.EditFlag);
+				{ var refEditFlag = serverInfo.EditFlag; DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.UserAuth.CAuthSetting.SetEditFlag(ref refEditFlag); serverInfo.EditFlag = refEditFlag; }
 			}
 			else if (serverType == "Ntlm")
 			{
@@ -326,7 +326,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.UserAuth
 				serverInfo.ServerType = "Ntlm";
 				serverInfo.ServerName = source.NtlmDomain;
 				serverInfo.NtlmInfo.NtlmDomain = source.NtlmDomain;
-				DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.UserAuth.CAuthSetting.SetEditFlag(ref serverInfo.EditFlag);
+				{ var refEditFlag = serverInfo.EditFlag; DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.UserAuth.CAuthSetting.SetEditFlag(ref refEditFlag); serverInfo.EditFlag = refEditFlag; }
 			}
 			return cAuthenticationServerInfo;
 		}
@@ -344,7 +344,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.UserAuth
 			cAuthenticationServerInfo.ServerType = "ActiveDirectory";
 			cAuthenticationServerInfo.ServerName = source.ActiveDirectoryDomain;
 			cAuthenticationServerInfo.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-			DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.UserAuth.CAuthSetting.SetEditFlag(ref cAuthenticationServerInfo.EditFlag);
+			{ var refEditFlag = cAuthenticationServerInfo.EditFlag; DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.UserAuth.CAuthSetting.SetEditFlag(ref refEditFlag); cAuthenticationServerInfo.EditFlag = refEditFlag; }
 			return cAuthenticationServerInfo;
 		}
 
@@ -354,9 +354,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.UserAuth
 		/// </summary>
 		private static void SetEditFlag(ref DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
 		{
-			if (enmEditFlag == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.dc_eEditFlag_Delete)
+			if (enmEditFlag == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified)
 			{
-				enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.dc_eEditFlag_None;
+				enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified;
 			}
 		}
 	}

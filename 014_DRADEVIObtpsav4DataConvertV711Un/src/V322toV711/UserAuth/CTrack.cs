@@ -45,7 +45,7 @@ public class CTrack
             for (int i = intStartIndex; i <= destList.Count - 1; i++)
             {
                 var enumVaue = destList[i].EditFlag;
-                if ((enumVaue == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.ADD) || (enumVaue == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.UPDATE))
+                if ((enumVaue == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended) || (enumVaue == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified))
                 {
                     // Grows the index array by one slot for each match. Array.Copy carries the
                     // earlier indexes over; its length is capped by the old array, so it never
@@ -69,7 +69,7 @@ public class CTrack
                 foreach (DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.CTrackInfo current in sourceList)
                 {
                     var enumVaue = current.EditFlag;
-                    if ((enumVaue == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NONE) || (enumVaue == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ADD) || (enumVaue == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.UPDATE))
+                    if ((enumVaue == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered) || (enumVaue == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended) || (enumVaue == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified))
                     {
                         // The return value is ignored because ConvertItem fills the existing
                         // destination object in place.

@@ -44,7 +44,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.UserAuth
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
                     var enumVaue = destList[i].EditFlag;
-                    if ((enumVaue == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.ADD) || (enumVaue == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.UPDATE))
+                    if ((enumVaue == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended) || (enumVaue == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified))
                     {
                         // Grows the index array by one slot per matching entry while keeping the
                         // indexes already found.
@@ -66,7 +66,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.UserAuth
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.CUserInfo current in sourceList)
                     {
                         var enumVaue = current.EditFlag;
-                        if ((enumVaue == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NONE) || (enumVaue == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ADD) || (enumVaue == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.UPDATE))
+                        if ((enumVaue == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered) || (enumVaue == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended) || (enumVaue == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified))
                         {
                             CUser.ConvertItem(current, destList[changedIndexList[intCount]], oAppOption);
                             intCount++;

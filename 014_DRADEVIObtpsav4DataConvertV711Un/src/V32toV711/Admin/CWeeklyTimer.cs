@@ -34,8 +34,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V32toV711.Admin
             }
             // Passing dest's own field by ref fills the existing object when present, or creates
             // one when it is null.
-            dest.LunchTime = ConvertLunchTime(source.LunchTime, ref dest.LunchTime);
-            dest.OverTime = ConvertOverTime(source.OverTime, ref dest.OverTime);
+            { var refLunchTime = dest.LunchTime; dest.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); dest.LunchTime = refLunchTime; }
+            { var refOverTime = dest.OverTime; dest.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); dest.OverTime = refOverTime; }
 
             // Permission is written in place, so dest.Permission must already exist.
             v711.Device.AdminSetting.Permanent.Parameter.CPermission oriPermission = dest.Permission;

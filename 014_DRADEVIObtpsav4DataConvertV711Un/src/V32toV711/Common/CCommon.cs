@@ -18,31 +18,25 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V32toV711.Common
         {
             switch (objEditFlag)
             {
-                case v32.Device.Common.CEnumDefine.EEditFlag.None:
-                    return v711.Device.Common.CEnumDefine.EEditFlag.None;
+                case v32.Device.Common.CEnumDefine.EEditFlag.Registered:
+                    return v711.Device.Common.CEnumDefine.EEditFlag.Registered;
 
-                case v32.Device.Common.CEnumDefine.EEditFlag.Add:
-                    return v711.Device.Common.CEnumDefine.EEditFlag.Add;
+                case v32.Device.Common.CEnumDefine.EEditFlag.Appended:
+                    return v711.Device.Common.CEnumDefine.EEditFlag.Appended;
 
-                case v32.Device.Common.CEnumDefine.EEditFlag.ReferWithEdit:
-                    return v711.Device.Common.CEnumDefine.EEditFlag.ReferWithEdit;
+                case v32.Device.Common.CEnumDefine.EEditFlag.Modified:
+                    return v711.Device.Common.CEnumDefine.EEditFlag.Modified;
 
-                case v32.Device.Common.CEnumDefine.EEditFlag.Edit:
-                    return v711.Device.Common.CEnumDefine.EEditFlag.Edit;
 
-                case v32.Device.Common.CEnumDefine.EEditFlag.ReferNoEdit:
-                    return v711.Device.Common.CEnumDefine.EEditFlag.ReferNoEdit;
 
-                case v32.Device.Common.CEnumDefine.EEditFlag.Delete:
-                    return v711.Device.Common.CEnumDefine.EEditFlag.Delete;
+                case v32.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                    return v711.Device.Common.CEnumDefine.EEditFlag.Deleted;
 
-                case v32.Device.Common.CEnumDefine.EEditFlag.Unknown:
-                    return v711.Device.Common.CEnumDefine.EEditFlag.Unknown;
 
                 // Any flag value not listed maps to Edit, so an unrecognised older value is
                 // treated as a change to write.
                 default:
-                    return v711.Device.Common.CEnumDefine.EEditFlag.Edit;
+                    return v711.Device.Common.CEnumDefine.EEditFlag.Modified;
 
             }
 

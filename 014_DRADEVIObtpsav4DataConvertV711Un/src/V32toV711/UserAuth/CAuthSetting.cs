@@ -342,13 +342,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V32toV711.UserAuth
                         dest.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
                         // Called on a freshly created object, so this only has an effect if the
                         // constructor's default flag is Delete.
-                        SetEditFlag(ref dest.EditFlag);
+                        { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
                         break;
                     }
                 case "Nds":
                     {
                         dest.IsEntryInfo = false;
-                        SetEditFlag(ref dest.EditFlag);
+                        { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
                         break;
                     }
                 case "Ntlm":
@@ -358,7 +358,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V32toV711.UserAuth
                         dest.ServerType = "Ntlm";
                         dest.ServerName = source.NtlmDomain;
                         dest.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                        SetEditFlag(ref dest.EditFlag);
+                        { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
                         break;
                     }
             }
@@ -383,7 +383,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V32toV711.UserAuth
                     ActiveDirectoryDomain = source.ActiveDirectoryDomain
                 },
             };
-            SetEditFlag(ref dest.EditFlag);
+            { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
             return dest;
         }
 
@@ -393,9 +393,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V32toV711.UserAuth
         /// <param name="enmEditFlag">編集フラグenum</param>
         private static void SetEditFlag(ref KMN.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
         {
-            if (enmEditFlag == KMN.Device.Common.CEnumDefine.EEditFlag.Delete)
+            if (enmEditFlag == KMN.Device.Common.CEnumDefine.EEditFlag.Deleted)
             {
-                enmEditFlag = KMN.Device.Common.CEnumDefine.EEditFlag.NoEdit;
+                enmEditFlag = KMN.Device.Common.CEnumDefine.EEditFlag.Registered;
             }
         }
     }

@@ -56,8 +56,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V32toV711.UserAuth
                     // be overwritten, in ascending order.
                     switch (moveList[i].EditFlag)
                     {
-                        case KMN.Device.Common.CEnumDefine.EEditFlag.Modify:
-                        case KMN.Device.Common.CEnumDefine.EEditFlag.Delete:
+                        case KMN.Device.Common.CEnumDefine.EEditFlag.Modified:
+                        case KMN.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             {
                                 // Grows the array by one for each match. Math.Min always comes out
                                 // as buf.Length here, so all earlier indexes are kept.
@@ -86,9 +86,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V32toV711.UserAuth
                     {
                         switch (item.EditFlag)
                         {
-                            case KM.Device.Common.CEnumDefine.EEditFlag.NoEdit:
-                            case KM.Device.Common.CEnumDefine.EEditFlag.Add:
-                            case KM.Device.Common.CEnumDefine.EEditFlag.Modify:
+                            case KM.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case KM.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case KM.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 {
                                     // Overwrites the existing destination object in place; the
                                     // return value is not needed.

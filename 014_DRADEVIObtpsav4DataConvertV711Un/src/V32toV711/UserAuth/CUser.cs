@@ -57,8 +57,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V32toV711.UserAuth
             {
                 switch (copyDestList[loop].EditFlag)
                 {
-                    case v711.Device.Common.CEnumDefine.EEditFlag.ReferWithEdit:
-                    case v711.Device.Common.CEnumDefine.EEditFlag.ReferNoEdit:
+                    case v711.Device.Common.CEnumDefine.EEditFlag.Modified:
                         // The array is reallocated one larger and the old indexes copied in, so
                         // after three matches it holds three indexes.
                         int[] tempArray = array;
@@ -79,9 +78,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V32toV711.UserAuth
                 {
                     switch (source.EditFlag)
                     {
-                        case v32.Device.Common.CEnumDefine.EEditFlag.None:
-                        case v32.Device.Common.CEnumDefine.EEditFlag.Add:
-                        case v32.Device.Common.CEnumDefine.EEditFlag.Edit:
+                        case v32.Device.Common.CEnumDefine.EEditFlag.Registered:
+                        case v32.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case v32.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // This assumes there are no more qualifying source entries than
                             // collected slots; an extra one would index past the end of the array.
                             ConvertItem(source, copyDestList[array[lastImportIndex]], oAppOption);

@@ -47,7 +47,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V345toV711.Address
                 for (int i = intStartIndex; i <= ((System.Collections.CollectionBase)destList).Count - 1; i++)
                 {
                     var eEditFlagTemp = destList[i].EditFlag;
-                    if (eEditFlagTemp == v4DataObject.Device.Common.CEnumDefine.EEditFlag.Setting || eEditFlagTemp == v4DataObject.Device.Common.CEnumDefine.EEditFlag.Delete)
+                    if (eEditFlagTemp == v4DataObject.Device.Common.CEnumDefine.EEditFlag.Registered || eEditFlagTemp == v4DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted)
                     {
                         // The index array grows one slot per match, so it always holds exactly
                         // intRecordCount positions.
@@ -62,9 +62,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V345toV711.Address
                     foreach (v345dataObject.Device.Address.CAbbr source in (System.Collections.CollectionBase)sourceList)
                     {
                         var eEditFlagTemp = source.EditFlag;
-                        if (eEditFlagTemp == v345dataObject.Device.Common.CEnumDefine.EEditFlag.Setting
-                            || eEditFlagTemp == v345dataObject.Device.Common.CEnumDefine.EEditFlag.Insert
-                            || eEditFlagTemp == v345dataObject.Device.Common.CEnumDefine.EEditFlag.Delete)
+                        if (eEditFlagTemp == v345dataObject.Device.Common.CEnumDefine.EEditFlag.Registered
+                            || eEditFlagTemp == v345dataObject.Device.Common.CEnumDefine.EEditFlag.Appended
+                            || eEditFlagTemp == v345dataObject.Device.Common.CEnumDefine.EEditFlag.Deleted)
                         {
                             // Every qualifying source entry consumes the next target position. If
                             // there are more of them than targets, intChangeIndexs[intSetCount]
@@ -94,9 +94,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V345toV711.Address
             v345dataObject.Device.Common.CEnumDefine.SendModeType sendModeType = source.WhatIsMySendMode();
             switch (sendModeType)
             {
-                case v345dataObject.Device.Common.CEnumDefine.SendModeType.NONE:
-                case v345dataObject.Device.Common.CEnumDefine.SendModeType.NETWORKFAX_MODE:
-                case v345dataObject.Device.Common.CEnumDefine.SendModeType.IFAX_MODE:
+                case v345dataObject.Device.Common.CEnumDefine.SendModeType.None:
+                case v345dataObject.Device.Common.CEnumDefine.SendModeType.IPAddressFax:
+                case v345dataObject.Device.Common.CEnumDefine.SendModeType.Ifax:
                     return false ;
                 default:
                     return true;

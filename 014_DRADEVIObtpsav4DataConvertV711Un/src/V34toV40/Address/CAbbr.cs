@@ -55,8 +55,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV40.Address
 				{
 					Libjocket.Device.Common.CEnumDefine.EEditFlag flag = collDest[ k ].EditFlag;
 					// 削除削除とリリース状態レコードはスキップ
-					if ( flag == Libjocket.Device.Common.CEnumDefine.EEditFlag.Delete ||
-						flag == Libjocket.Device.Common.CEnumDefine.EEditFlag.Releast )
+					if ( flag == Libjocket.Device.Common.CEnumDefine.EEditFlag.Deleted ||
+						flag == Libjocket.Device.Common.CEnumDefine.EEditFlag.NotRegistered )
 					{
 						// DelList grows by one slot per free record and keeps the earlier indices.
 						// Finding three free slots at 5, 8 and 9 gives DelList {5, 8, 9} after
@@ -82,9 +82,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV40.Address
 						Raster.Device.Common.CEnumDefine.EEditFlag flag = sa.EditFlag;
 						// Only new, edited or bookmark-only source records fill the free slots.
 						// Any other flag is skipped and does not use up a slot.
-						if ( flag == Raster.Device.Common.CEnumDefine.EEditFlag._new ||
-							flag == Raster.Device.Common.CEnumDefine.EEditFlag.Edit ||
-							flag == Raster.Device.Common.CEnumDefine.EEditFlag.BookMarkOnly )
+						if ( flag == Raster.Device.Common.CEnumDefine.EEditFlag.Appended ||
+							flag == Raster.Device.Common.CEnumDefine.EEditFlag.Modified ||
+							flag == Raster.Device.Common.CEnumDefine.EEditFlag.Registered )
 						{
 							if ( IsEnableSendMode( sa ) )
 							{
@@ -122,22 +122,16 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV40.Address
 			//保存対象のSendModeか判定を行います。
 			switch ( sendMode )
 			{
-				case Raster.Device.Common.CEnumDefine.SendModeType.SmbMode:
-				case Raster.Device.Common.CEnumDefine.SendModeType.IfaxMode:
-				case Raster.Device.Common.CEnumDefine.SendModeType.EMailMode:
-				case Raster.Device.Common.CEnumDefine.SendModeType.FtpServerMode:
-				case Raster.Device.Common.CEnumDefine.SendModeType.SmbPrintMode:
-				case Raster.Device.Common.CEnumDefine.SendModeType.SmbPrintScanMode:
-				case Raster.Device.Common.CEnumDefine.SendModeType.SmbPrintCopyMode:
-				case Raster.Device.Common.CEnumDefine.SendModeType.FolderMode:
-				case Raster.Device.Common.CEnumDefine.SendModeType.BoxMode:
-				case Raster.Device.Common.CEnumDefine.SendModeType.FaxMode:
-				case Raster.Device.Common.CEnumDefine.SendModeType.IPAddressFaxMode:
-				case Raster.Device.Common.CEnumDefine.SendModeType.SipFaxMode:
+				case Raster.Device.Common.CEnumDefine.SendModeType.Smb:
+				case Raster.Device.Common.CEnumDefine.SendModeType.Ifax:
+				case Raster.Device.Common.CEnumDefine.SendModeType.Email:
+				case Raster.Device.Common.CEnumDefine.SendModeType.Ftp:
+				case Raster.Device.Common.CEnumDefine.SendModeType.Box:
+				case Raster.Device.Common.CEnumDefine.SendModeType.Fax:
+				case Raster.Device.Common.CEnumDefine.SendModeType.IPAddressFax:
+				case Raster.Device.Common.CEnumDefine.SendModeType.SipFax:
 					return (true);
-				case Raster.Device.Common.CEnumDefine.SendModeType.CentreMode:
-				case Raster.Device.Common.CEnumDefine.SendModeType.DeviceBoxMode:
-				case Raster.Device.Common.CEnumDefine.SendModeType.TemporaryMode:
+				case Raster.Device.Common.CEnumDefine.SendModeType.BoxBody:
 					return (false);
 				default:
 					return (true);
@@ -322,7 +316,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV40.Address
 				}
 			}
 			// 編集フラグの決定
-			dest.EditFlag = DataConvertV41.UnityToUnity.V34toV40.Common.CCommon.GetEditFlag( source.EditFlag );
+			dest.EditFlag = Common.CCommon.GetEditFlag( source.EditFlag );
 			return dest;
 		}
 

@@ -18,9 +18,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV40.Address
             Libjocket.Device.Address.CProgramKeyCollection list = new Libjocket.Device.Address.CProgramKeyCollection();
             foreach (Raster.Device.Address.CProgramKey source in sourceList)
             {
-                // Each item is converted by the CProgramKey class in the DataConvertV401
-                // namespace, not by the Convert overload of this class.
-                list.Add(DataConvertV401.UnityToUnity.V34toV40.Address.CProgramKey.Convert(source));
+                list.Add(Convert(source));
             }
             return list;
         }

@@ -69,7 +69,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV711.Address
 				for (int x = intStartIndex; x <= destList.Count - 1; x++)
 				{
 
-					if (destList[x].EditFlag == V34CEnumDefine.Del || destList[x].EditFlag == V34CEnumDefine.Del_NoCondition)
+					if (destList[x].EditFlag == V34CEnumDefine.Deleted || destList[x].EditFlag == V34CEnumDefine.Deleted)
 					{
 						var tmp = intList;
 						// The array grows by one for each freed slot; for example, slots 3 and 7
@@ -89,7 +89,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV711.Address
 					{
 						// Only Mod, NEW and Non source entries are moved; deleted and initialising
 						// entries are skipped.
-						if (abbr.EditFlag == DataObjectV34CEnumDefine.Mod || abbr.EditFlag == DataObjectV34CEnumDefine.NEW || abbr.EditFlag == DataObjectV34CEnumDefine.Non)
+						if (abbr.EditFlag == DataObjectV34CEnumDefine.Modified || abbr.EditFlag == DataObjectV34CEnumDefine.Appended || abbr.EditFlag == DataObjectV34CEnumDefine.Registered)
 						{
 							if (IsEnableSendMode(abbr))
 							{
@@ -116,9 +116,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV711.Address
 			// are rejected, every other mode is kept.
 			DataObjectV34.Device.Common.CEnumDefine.SendModeType destSendMode = source.WhatIsMySendMode();
 
-			if (destSendMode == DataObjectV34.Device.Common.CEnumDefine.SendModeType.NetworkFAX
-				|| destSendMode == DataObjectV34.Device.Common.CEnumDefine.SendModeType.InternetFAX
-				|| destSendMode == DataObjectV34.Device.Common.CEnumDefine.SendModeType.PCFAX)
+			if (destSendMode == DataObjectV34.Device.Common.CEnumDefine.SendModeType.IPAddressFax
+				|| destSendMode == DataObjectV34.Device.Common.CEnumDefine.SendModeType.Ifax
+				|| destSendMode == DataObjectV34.Device.Common.CEnumDefine.SendModeType.Fax)
 			{
 				return false;
 			}
@@ -269,7 +269,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV711.Address
 
 
 
-      DataObjectV711.Device.Address.Parameter.CIfaxMode ifax = dlgFaxConfiguration.IfaxMode;
+      DataObjectV711.Device.Address.Parameter.CIfaxCapability ifax = dlgFaxConfiguration.IfaxMode;
 
 			//--- B-STAR-1759 組込み改修 ------------------->>>>>
 			//---- v3.5では boolean に対応されているが それ以前が対応されていないため コントロールの変更により対応する

@@ -44,10 +44,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV711.Admin
 				tempDest.WeeklyTimerSettingList = ConvertList(source.WeeklyTimerSettingList);
 			}
 			//--- 2016/12/13 マージ漏れ(内部で検証対応のパッチ取り込み) -----<<<<<<
-			tempDest.LunchTime = ConvertLunchTime(source.LunchTime, ref tempDest.LunchTime);
+			{ var refLunchTime = tempDest.LunchTime; tempDest.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); tempDest.LunchTime = refLunchTime; }
 			// ConvertOverTime may create a new object through ref; assigning its return value as
 			// well keeps the property and the ref target the same.
-			tempDest.OverTime = ConvertOverTime(source.OverTime, ref tempDest.OverTime);
+			{ var refOverTime = tempDest.OverTime; tempDest.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); tempDest.OverTime = refOverTime; }
 			// Only the two print permissions are copied; Permission must already exist in dest.
 			var withBlock = tempDest.Permission;
 			withBlock.FaxPrint = source.Permission.FaxPrint;

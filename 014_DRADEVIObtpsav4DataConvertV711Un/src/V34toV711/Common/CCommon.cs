@@ -20,31 +20,22 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV711.Common
 
 			switch (objEditFlag)
 			{
-				case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NEW:
-					objResult = DataObjectV711.Device.Common.CEnumDefine.EEditFlag.NEW;
+				case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended:
+					objResult = DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended;
 					break;
-				case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Non:
-					objResult = DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Non;
+				case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered:
+					objResult = DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Registered;
 					break;
-				case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Mod:
-					objResult = DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Mod;
+				case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified:
+					objResult = DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified;
 					break;
-				case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Del:
-					objResult = DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Del;
-					break;
-				case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Del_NoCondition:
-					objResult = DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Del_NoCondition;
-					break;
-				case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.AllInit:
-					objResult = DataObjectV711.Device.Common.CEnumDefine.EEditFlag.AllInit;
-					break;
-				case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.SettingInit:
-					objResult = DataObjectV711.Device.Common.CEnumDefine.EEditFlag.SettingInit;
+				case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted:
+					objResult = DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Deleted;
 					break;
 				// Any v34 flag without a named case falls back to Non, so an unmapped flag is
 				// treated as unedited rather than failing.
 				default:
-					objResult = DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Non;
+					objResult = DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Registered;
 					break;
 			}
 

@@ -327,13 +327,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV711.UserAuth
                     dest.ServerName = source.ActiveDirectoryDomain;
                     dest.ServerType = "ActiveDirectory";
                     dest.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-                    SetEditFlag(ref dest.EditFlag);
+                    { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
                     break;
                 // The NDS entry only gets IsEntryInfo false and the edit flag adjustment; its
                 // Index, name and type keep their defaults.
                 case "Nds":
                     dest.IsEntryInfo = false;
-                    SetEditFlag(ref dest.EditFlag);
+                    { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
                     break;
                 case "Ntlm":
                     dest.Index = "1";
@@ -341,7 +341,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV711.UserAuth
                     dest.ServerType = "Ntlm";
                     dest.ServerName = source.NtlmDomain;
                     dest.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                    SetEditFlag(ref dest.EditFlag);
+                    { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
                     break;
             }
 
@@ -365,7 +365,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV711.UserAuth
             temp.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
             // A new entry's flag is normally the enum default, so this only changes it when that
             // default is Remove.
-            SetEditFlag(ref temp.EditFlag);
+            { var refEditFlag = temp.EditFlag; SetEditFlag(ref refEditFlag); temp.EditFlag = refEditFlag; }
 
             return temp;
         }
@@ -380,7 +380,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV711.UserAuth
             // Only Remove is rewritten; every other flag value is left unchanged.
             if (enmEditFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Remove)
             {
-                enmEditFlag = DataObjectV711.Device.Common.CEnumDefine.EEditFlag.New;
+                enmEditFlag = DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended;
             }
         }
     }

@@ -52,7 +52,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV711.UserAuth
                 for (var i = intStartIndex; i <= destList.Count - 1; i++)
                 {
                     V711.Device.Common.CEnumDefine.EEditFlag editFlag = destList[i].EditFlag;
-                    if (editFlag == V711.Device.Common.CEnumDefine.EEditFlag.NEW || editFlag == V711.Device.Common.CEnumDefine.EEditFlag.UPDATE)
+                    if (editFlag == V711.Device.Common.CEnumDefine.EEditFlag.Appended || editFlag == V711.Device.Common.CEnumDefine.EEditFlag.Modified)
                     {
                         // The index array is regrown by one slot per match and the old entries are
                         // copied over, so after n matches it holds exactly n indices.
@@ -75,7 +75,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV711.UserAuth
                     foreach (CTrackInfo source in sourceList)
                     {
                         CEnumDefine.EEditFlag editFlag = source.EditFlag;
-                        if (editFlag == CEnumDefine.EEditFlag.None || editFlag == CEnumDefine.EEditFlag.NEW || editFlag == CEnumDefine.EEditFlag.UPDATE || editFlag == CEnumDefine.EEditFlag.REFER)
+                        if (editFlag == CEnumDefine.EEditFlag.Registered || editFlag == CEnumDefine.EEditFlag.Appended || editFlag == CEnumDefine.EEditFlag.Modified || editFlag == CEnumDefine.EEditFlag.Registered)
                         {
                             // This relies on there being at least as many qualifying source items
                             // as collected slots; if there are more, intIndex is indexed past its

@@ -53,7 +53,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV711.UserAuth
                 for (var i = intStartIndex; i <= destList.Count - 1; i++)
                 {
                     V711.Device.Common.CEnumDefine.EEditFlag editFlag = destList[i].EditFlag;
-                    if (editFlag == V711.Device.Common.CEnumDefine.EEditFlag.NEW || editFlag == V711.Device.Common.CEnumDefine.EEditFlag.UPDATE)
+                    if (editFlag == V711.Device.Common.CEnumDefine.EEditFlag.Appended || editFlag == V711.Device.Common.CEnumDefine.EEditFlag.Modified)
                     {
                         int[] tmp = intIndex;
                         intIndex = new int[intCount + 1];
@@ -73,7 +73,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV711.UserAuth
                         CEnumDefine.EEditFlag editFlag = source.EditFlag;
                         // The k-th source user flagged None, NEW, UPDATE or REFER overwrites the
                         // k-th collected slot, so qualifying sources must not outnumber slots.
-                        if (editFlag == CEnumDefine.EEditFlag.None || editFlag == CEnumDefine.EEditFlag.NEW || editFlag == CEnumDefine.EEditFlag.UPDATE || editFlag == CEnumDefine.EEditFlag.REFER)
+                        if (editFlag == CEnumDefine.EEditFlag.Registered || editFlag == CEnumDefine.EEditFlag.Appended || editFlag == CEnumDefine.EEditFlag.Modified || editFlag == CEnumDefine.EEditFlag.Registered)
                         {
                             ConvertItem(source, destList[intIndex[intConvertCount]], oAppOption);
                             intConvertCount++;

@@ -361,11 +361,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V40toV711.UserAuth
 					dest_AuthenticationServerInfo.ServerName = source.ActiveDirectoryDomain;
 					dest_AuthenticationServerInfo.ServerType = "ActiveDirectory";
 					dest_AuthenticationServerInfo.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-					SetEditFlag(ref dest_AuthenticationServerInfo.EditFlag);
+					{ var refEditFlag = dest_AuthenticationServerInfo.EditFlag; SetEditFlag(ref refEditFlag); dest_AuthenticationServerInfo.EditFlag = refEditFlag; }
 					break;
 				case "Nds":
 					dest_AuthenticationServerInfo.IsEntryInfo = false;
-					SetEditFlag(ref dest_AuthenticationServerInfo.EditFlag);
+					{ var refEditFlag = dest_AuthenticationServerInfo.EditFlag; SetEditFlag(ref refEditFlag); dest_AuthenticationServerInfo.EditFlag = refEditFlag; }
 					break;
 				case "Ntlm":
 					dest_AuthenticationServerInfo.Index = "1";
@@ -373,7 +373,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V40toV711.UserAuth
 					dest_AuthenticationServerInfo.ServerType = "Ntlm";
 					dest_AuthenticationServerInfo.ServerName = source.NtlmDomain;
 					dest_AuthenticationServerInfo.NtlmInfo.NtlmDomain = source.NtlmDomain;
-					SetEditFlag(ref dest_AuthenticationServerInfo.EditFlag);
+					{ var refEditFlag = dest_AuthenticationServerInfo.EditFlag; SetEditFlag(ref refEditFlag); dest_AuthenticationServerInfo.EditFlag = refEditFlag; }
 					break;
 			}
 			return res;
@@ -399,7 +399,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V40toV711.UserAuth
 			};
 			// The flag is read from the newly constructed object, so the result depends on that
 			// object's default EditFlag.
-			SetEditFlag(ref res.EditFlag);
+			{ var refEditFlag = res.EditFlag; SetEditFlag(ref refEditFlag); res.EditFlag = refEditFlag; }
 			return res;
 		}
 
@@ -411,9 +411,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V40toV711.UserAuth
 		{
 			// Only PartialModify is changed, to NoModified. Every other flag value passes through
 			// unchanged.
-			if (enmEditFlag == CEnumDefine.EEditFlag.PartialModify)
+			if (enmEditFlag == CEnumDefine.EEditFlag.Modified)
 			{
-				enmEditFlag = CEnumDefine.EEditFlag.NoModified;
+				enmEditFlag = CEnumDefine.EEditFlag.Registered;
 			}
 		}
 	}

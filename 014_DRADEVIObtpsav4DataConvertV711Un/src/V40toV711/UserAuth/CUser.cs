@@ -63,8 +63,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V40toV711.UserAuth
                 {
                     switch (c[i].EditFlag)
                     {
-                        case V711DataObjectCmnEnum.EEditFlag.新規登録:
-                        case V711DataObjectCmnEnum.EEditFlag.更新:
+                        case V711DataObjectCmnEnum.EEditFlag.Registered:
                             Array.Resize(ref intSourceIndex, count + 1);
                             intSourceIndex[count] = i;
                             count++;
@@ -85,9 +84,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V40toV711.UserAuth
                     {
                         switch (source.EditFlag)
                         {
-                            case V4DataObjectCmnEnum.EEditFlag.エラー:
-                            case V4DataObjectCmnEnum.EEditFlag.新規登録:
-                            case V4DataObjectCmnEnum.EEditFlag.更新:
+                            case V4DataObjectCmnEnum.EEditFlag.Registered:
                                 ConvertItem(source, c[intSourceIndex[index]], oAppOption);
                                 index++;
                                 break;

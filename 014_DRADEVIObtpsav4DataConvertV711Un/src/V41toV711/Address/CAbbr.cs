@@ -61,8 +61,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V41toV711.Address
             {
                 switch (destList[intIdx].EditFlag)
                 {
-                    case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Add:
-                    case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Edit:
+                    case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended:
+                    case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified:
                         if (arrEditPosition == null)
                         {
                             // The array grows by one per hit and the old contents are copied over.
@@ -95,9 +95,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V41toV711.Address
                     // slots. The nth accepted source entry goes to the nth Add/Edit slot.
                     switch (item.EditFlag)
                     {
-                        case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add:
-                        case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Edit:
-                        case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.None:
+                        case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified:
+                        case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered:
                             // 送信方式毎に有効/無効を判定
                             if (IsEnableSendMode(item))
                             {
@@ -127,9 +127,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V41toV711.Address
             DataObjectV41.Device.Common.CEnumDefine.SendModeType eTargetType = source.WhatIsMySendMode();
 
             // V7の送信方式に対象の種別、且つ、HDD_ACCデータを除外（暗号化タイプの定義が異なるため）
-            if (eTargetType == DataObjectV41.Device.Common.CEnumDefine.SendModeType.HDD_ACC ||
-                eTargetType == DataObjectV41.Device.Common.CEnumDefine.SendModeType.PC_HDD ||
-                eTargetType == DataObjectV41.Device.Common.CEnumDefine.SendModeType.File_HDD)
+            if (eTargetType == DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                eTargetType == DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                eTargetType == DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 // These three send modes are excluded. The comment above gives the reason: the
                 // encryption type definitions differ between the formats.
@@ -318,7 +318,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V41toV711.Address
             #endregion
 
             #region IfaxMode
-            DataObjectV711.Device.Address.Parameter.CIfaxMode IfaxMode = FaxConfiguration.IfaxMode;
+            DataObjectV711.Device.Address.Parameter.CIfaxCapability IfaxMode = FaxConfiguration.IfaxMode;
 
             #region Capability
             DataObjectV711.Device.Address.Parameter.CCapability Capability = IfaxMode.Capability;

@@ -61,8 +61,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V422toV711.Address
                     {
                         switch (destList[destCount].EditFlag)
                         {
-                            case DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Dirty:
-                            case DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.DirtyFieldBySystem:
+                            case DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 Array.Resize(ref ids, intSize + 1);
                                 ids[intSize] = destCount;
                                 intSize++;
@@ -79,9 +78,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V422toV711.Address
                             // flag is skipped without using a slot.
                             switch (oItem.EditFlag)
                             {
-                                case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Clean:
-                                case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.New:
-                                case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Dirty:
+                                case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered:
+                                case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended:
                                     // DB未登録は取り除く
                                     if (IsEnableSendMode(oItem))
                                     {
@@ -120,9 +118,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V422toV711.Address
             // and the overwrite path; every other send mode is accepted.
             switch (source.WhatIsMySendMode())
             {
-                case V422.Device.Common.CEnumDefine.SendModeType.NotRegist:
-                case V422.Device.Common.CEnumDefine.SendModeType.GroupKind:
-                case V422.Device.Common.CEnumDefine.SendModeType.LongIPAndFQDN:
+                case V422.Device.Common.CEnumDefine.SendModeType.NotRegistered:
+                case V422.Device.Common.CEnumDefine.SendModeType.GroupAbbr:
                     return false;
                 default:
                     return true;

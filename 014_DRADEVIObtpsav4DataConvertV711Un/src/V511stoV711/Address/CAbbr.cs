@@ -49,7 +49,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V511stoV711.Address
                 for (int i = intStartIndex; i <= num1; i++)
                 {
                     DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag eEditFlag = cAbbrCollections[i].EditFlag;
-                    if (eEditFlag == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modify || eEditFlag == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modify_Send)
+                    if (eEditFlag == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified || eEditFlag == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified)
                     {
                         // The index array grows by one slot per match, so after the loop it holds
                         // exactly the positions flagged Modify or Modify_Send, in ascending order.
@@ -65,7 +65,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V511stoV711.Address
                         DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag eEditFlag1 = sourceList1.EditFlag;
                         // Skips source entries whose flag orders after Modify, except Modify_Send;
                         // entries with a lower-ordered flag fall through and are still written.
-                        if (eEditFlag1 > DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modify && eEditFlag1 != DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modify_Send)
+                        if (eEditFlag1 > DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified && eEditFlag1 != DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified)
                         {
                             continue;
                         }
@@ -95,7 +95,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V511stoV711.Address
         private static bool IsEnableSendMode(DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Address.CAbbr source)
         {
             DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.SendModeType sendModeType = source.WhatIsMySendMode();
-            if (sendModeType == DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.SendModeType.IPP || sendModeType == DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.SendModeType.Scan || sendModeType == DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.SendModeType.VBX)
+            if (sendModeType == DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered || sendModeType == DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered || sendModeType == DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }

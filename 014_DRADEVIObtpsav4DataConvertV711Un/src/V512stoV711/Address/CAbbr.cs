@@ -2,7 +2,6 @@
 
 using System;
 
-using DRADEVIO.bt.psa.v2.Plugin.ConfPluginHelper;
 using DV711                         = DRADEVIO.bt.psa.v4.DataObjectV711;
 using DV512sAddressDevice           = DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Address;
 using DV512sCommonDevice            = DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common;
@@ -72,8 +71,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V512stoV711.Address
 
                 switch (iEditFlag)
                 {
-                    case DV711CommonDevice.CEnumDefine.EEditFlag.Add:
-                    case DV711CommonDevice.CEnumDefine.EEditFlag.UpDate:
+                    case DV711CommonDevice.CEnumDefine.EEditFlag.Appended:
+                    case DV711CommonDevice.CEnumDefine.EEditFlag.Modified:
                         {
                             int[] _index = indexs;
                             // Grows the index array by one slot per match and copies the old
@@ -100,9 +99,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V512stoV711.Address
 
                     switch (iEditFlag)
                     {
-                        case DV512sCommonDevice.CEnumDefine.EEditFlag.None:
-                        case DV512sCommonDevice.CEnumDefine.EEditFlag.Add:
-                        case DV512sCommonDevice.CEnumDefine.EEditFlag.UpDate:
+                        case DV512sCommonDevice.CEnumDefine.EEditFlag.Registered:
+                        case DV512sCommonDevice.CEnumDefine.EEditFlag.Appended:
+                        case DV512sCommonDevice.CEnumDefine.EEditFlag.Modified:
                             {
                                 //送信モードが設定されていなかったら追加しない
                                 if (!IsEnableSendMode(obj)) continue;
@@ -142,8 +141,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V512stoV711.Address
             // AddressMode. The same rule applies in CreateCollection and in MoveCollection.
             DV512sCommonDevice.CEnumDefine.SendModeType iSendMode = source.WhatIsMySendMode();
             if ((iSendMode == DV512sCommonDevice.CEnumDefine.SendModeType.None) ||
-                (iSendMode == DV512sCommonDevice.CEnumDefine.SendModeType.EmailMode) ||
-                (iSendMode == DV512sCommonDevice.CEnumDefine.SendModeType.AddressMode))
+                (iSendMode == DV512sCommonDevice.CEnumDefine.SendModeType.Email) ||
+                (iSendMode == DV512sCommonDevice.CEnumDefine.SendModeType.NotRegistered))
             {
                 return false;
             }

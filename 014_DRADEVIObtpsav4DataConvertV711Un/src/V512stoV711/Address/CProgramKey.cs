@@ -2,7 +2,6 @@
 
 using System;
 
-using DRADEVIO.bt.psa.v2.Plugin.ConfPluginHelper;
 using DV711 = DRADEVIO.bt.psa.v4.DataObjectV711;
 using DV512sAddressDevice = DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Address;
 using DV711AddressDevice = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Address;

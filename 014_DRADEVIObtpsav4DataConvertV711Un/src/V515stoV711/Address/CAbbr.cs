@@ -115,8 +115,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V515stoV711.Address
                 {
                     switch (dest[i].EditFlag)
                     {
-                        case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.DELETE:
-                        case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.ADD:
+                        case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                        case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended:
 
                             // The index array grows by one for each match, keeping the earlier
                             // indices; for example {4, 7} becomes {4, 7, 9}.
@@ -147,9 +147,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V515stoV711.Address
                     {
                         switch (source.EditFlag)
                         {
-                            case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.NONE:
-                            case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.CHANGE:
-                            case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.REPLACE:
+                            case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Modified:
 
                                 // 送信モードが適合ならば...
                                 if (IsEnableSendMode(source))
@@ -185,9 +184,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V515stoV711.Address
             DataObjectV515s.Device.Common.CEnumDefine.SendModeType type = source.WhatIsMySendMode();
             switch (type)
             {
-                case DataObjectV515s.Device.Common.CEnumDefine.SendModeType.FTP:
-                case DataObjectV515s.Device.Common.CEnumDefine.SendModeType.WEBDAV:
-                case DataObjectV515s.Device.Common.CEnumDefine.SendModeType.SCAN_TO_BOX:
+                case DataObjectV515s.Device.Common.CEnumDefine.SendModeType.Ftp:
+                case DataObjectV515s.Device.Common.CEnumDefine.SendModeType.WebDav:
+                case DataObjectV515s.Device.Common.CEnumDefine.SendModeType.Box:
                     return false;
 
                 default:

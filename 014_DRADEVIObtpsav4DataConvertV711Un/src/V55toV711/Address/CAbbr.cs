@@ -50,7 +50,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V55toV711.Address {
                     v711.Device.Common.CEnumDefine.EEditFlag editStatus = destList[i].EditFlag;
 
                     // 編集対象か？
-                    if (editStatus != v711.Device.Common.CEnumDefine.EEditFlag.Delete && editStatus != v711.Device.Common.CEnumDefine.EEditFlag.Upload) {
+                    if (editStatus != v711.Device.Common.CEnumDefine.EEditFlag.Deleted && editStatus != v711.Device.Common.CEnumDefine.EEditFlag.Registered) {
                         continue;
                     }
                     // Grows by one per qualifying slot, so indexes stay in ascending order. The
@@ -73,7 +73,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V55toV711.Address {
                         v55.Device.Common.CEnumDefine.EEditFlag editStatus = source.EditFlag;
 
                         // 対象外となっているデータであれば
-                        if (editStatus != v55.Device.Common.CEnumDefine.EEditFlag.NoEdit && editStatus != v55.Device.Common.CEnumDefine.EEditFlag.Create && editStatus != v55.Device.Common.CEnumDefine.EEditFlag.Fail) {
+                        if (editStatus != v55.Device.Common.CEnumDefine.EEditFlag.Registered && editStatus != v55.Device.Common.CEnumDefine.EEditFlag.Appended && editStatus != v55.Device.Common.CEnumDefine.EEditFlag.Registered) {
                             continue;
                         }
 
@@ -101,9 +101,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V55toV711.Address {
             bool bRet = true;
             v55.Device.Common.CEnumDefine.SendModeType sendMode = source.WhatIsMySendMode();
             switch (sendMode) {
-                case v55.Device.Common.CEnumDefine.SendModeType.CarryOver:
-                case v55.Device.Common.CEnumDefine.SendModeType.PasswordNotSet:
-                case v55.Device.Common.CEnumDefine.SendModeType.FaxPasswordNotSet:
+                case v55.Device.Common.CEnumDefine.SendModeType.NotRegistered:
+                case v55.Device.Common.CEnumDefine.SendModeType.Fax:
                     bRet = false;
                     break;
                 default:

@@ -63,8 +63,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V611toV711.Address
                 {
                     switch (dest[i].EditFlag)
                     {
-                        case P11.Device.Common.CEnumDefine.EEditFlag.Change:
-                        case P11.Device.Common.CEnumDefine.EEditFlag.Delete:
+                        case P11.Device.Common.CEnumDefine.EEditFlag.Modified:
+                        case P11.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             //宛先リストの変更(2)、削除(4)のインデックスのみ配列に登録する。
                             int[] work = cntList;
                             // The array grows by one for each hit and the old contents are copied
@@ -93,9 +93,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V611toV711.Address
                         {
                             // Only None, Add and None_Supported entries are merged; every other
                             // flag is skipped and uses up no slot.
-                            case EEditFlag.None:
-                            case EEditFlag.Add:
-                            case EEditFlag.None_Supported:
+                            case EEditFlag.Registered:
+                            case EEditFlag.Appended:
                                 if (IsEnableSendMode(source))
                                 {
                                     // The target slot is converted in place, so the object already
@@ -129,9 +128,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V611toV711.Address
             // counts as sendable, including any value added to SendModeType in the future.
             SendModeType mode = source.WhatIsMySendMode();
 
-            if (mode == SendModeType.Folder ||
-                mode == SendModeType.AuthNone ||
-                mode == SendModeType.AuthGroup)
+            if (mode == SendModeType.NotRegistered ||
+                mode == SendModeType.None ||
+                mode == SendModeType.GroupAbbr)
             {
                 return false;
             }
@@ -352,7 +351,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V611toV711.Address
 						
 			// オブジェクトの値を相手にコピーする(ディープコピー)
 			object obj = (object)backup;
-			DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V611toV711.CTransferByReflection.Transfer(source, ref obj , DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V611toV711.CTransferByReflection.CopyMethod.PropToField);
+			DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.CTransferByReflection.Transfer(source, ref obj , DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.CTransferByReflection.CopyMethod.PropToField);
 			
             // The edit flag is set after the reflection copy, so the value mapped by GetEditFlag
             // always replaces whatever the copy put there.

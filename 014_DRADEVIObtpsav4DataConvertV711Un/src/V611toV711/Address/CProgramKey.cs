@@ -36,7 +36,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V611toV711.Address
 						 
 			// オブジェクトの値を相手にコピーする(ディープコピー)
 			object obj = (object)backup;
-			DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V611toV711.CTransferByReflection.Transfer(source, ref obj , DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V611toV711.CTransferByReflection.CopyMethod.PropToField);
+			DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.CTransferByReflection.Transfer(source, ref obj , DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.CTransferByReflection.CopyMethod.PropToField);
 			
             // The edit flag is set after the reflection copy, so the value mapped by GetEditFlag
             // always replaces whatever the copy put there.

@@ -3,7 +3,7 @@ using DRADEVIO.bt.psa.v4.DataObjectV612.Device.Address;
 using DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common;
 using TDV711 = DRADEVIO.bt.psa.v4.DataObjectV711;
 using T = DRADEVIO.bt.psa.v4.DataObjectV612;
-using CTransferByReflection = DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V612toV711.Common.CTransferByReflection;
+using CTransferByReflection = DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.CTransferByReflection;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V612toV711.Address
 {
@@ -70,8 +70,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V612toV711.Address
                 {
                     switch (tempDestList[intCounter].EditFlag)
                     {
-                        case TDV711.Device.Common.CEnumDefine.EEditFlag.Change:
-                        case TDV711.Device.Common.CEnumDefine.EEditFlag.Add:
+                        case TDV711.Device.Common.CEnumDefine.EEditFlag.Modified:
+                        case TDV711.Device.Common.CEnumDefine.EEditFlag.Appended:
                             int[] arrTemp = intArrIndex;    //退避用
                             // Reallocated on each hit and the old contents copied over, growing
                             // the array by exactly one.
@@ -97,9 +97,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V612toV711.Address
                         {
                             // Upload counts as a source item to move, though only Change and Add
                             // mark a destination slot as a target.
-                            case CEnumDefine.EEditFlag.Upload:
-                            case CEnumDefine.EEditFlag.Change:
-                            case CEnumDefine.EEditFlag.Add:
+                            case CEnumDefine.EEditFlag.Registered:
+                            case CEnumDefine.EEditFlag.Modified:
+                            case CEnumDefine.EEditFlag.Appended:
                                 //メール送信機能だけを変換する。
                                 if (IsEnableSendMode(sourceItem))
                                 {
@@ -136,9 +136,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V612toV711.Address
             // including unknown ones, is accepted.
             T.Device.Common.CEnumDefine.SendModeType sendmode = source.WhatIsMySendMode();
             // v5で追加されたモードはリターンしない
-            if (sendmode == CEnumDefine.SendModeType.ScanToUrlDownload ||
-                sendmode == CEnumDefine.SendModeType.ScanToCloud ||
-                sendmode == CEnumDefine.SendModeType.ScanToUsb)
+            if (sendmode == CEnumDefine.SendModeType.NotRegistered ||
+                sendmode == CEnumDefine.SendModeType.NotRegistered ||
+                sendmode == CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }

@@ -4,7 +4,7 @@ using DEF612 = DRADEVIO.bt.psa.v4.DataObjectV612.Device.Address;
 using DEF711 = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Address;
 using CPKCollection612 = DRADEVIO.bt.psa.v4.DataObjectV612.Device.Address.CProgramKeyCollection;
 using CPKCollection711 = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Address.CProgramKeyCollection;
-using CTransferByReflection = DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V612toV711.Common.CTransferByReflection;
+using CTransferByReflection = DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.CTransferByReflection;
 namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V612toV711.Address
 {
     /// <summary>

@@ -73,8 +73,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V66stoV711.Address
                 DataObjectV711.Device.Common.CEnumDefine.EEditFlag _EditFlag = _destList[intIndx].EditFlag;
 
                 //AddまたはModifyのアイテムがあれば、そのインデックスを保持しておく。
-                if (    ( _EditFlag == CEnumDefine.EEditFlag.Add ) 
-                     || ( _EditFlag == CEnumDefine.EEditFlag.Modify )  )
+                if (    ( _EditFlag == CEnumDefine.EEditFlag.Appended ) 
+                     || ( _EditFlag == CEnumDefine.EEditFlag.Modified )  )
                 {
                     // Grows the array by one element per match and copies the old contents over.
                     // With matches at indexes 2 and 5, the array becomes [2], then [2, 5].
@@ -99,9 +99,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V66stoV711.Address
                    {
                         DataObjectV66s.Device.Common.CEnumDefine.EEditFlag _editFlg = source.EditFlag;
               
-                        if (   _editFlg == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.None 
-                            || _editFlg == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Ignore 
-                            || _editFlg == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Delete)
+                        if (   _editFlg == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered 
+                            || _editFlg == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered 
+                            || _editFlg == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Deleted)
                         {
                               if (IsEnableSendMode(source))
                               {
@@ -135,9 +135,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V66stoV711.Address
             // Only the send-mode type is checked. The three types rejected below are the ones
             // treated as not registrable in V711.
             DataObjectV66s.Device.Common.CEnumDefine.SendModeType eSendMode = source.WhatIsMySendMode();
-            if (eSendMode == DataObjectV66s.Device.Common.CEnumDefine.SendModeType.AccessFn
-             || eSendMode == DataObjectV66s.Device.Common.CEnumDefine.SendModeType.PublicFax
-             || eSendMode == DataObjectV66s.Device.Common.CEnumDefine.SendModeType.MobileFax)
+            if (eSendMode == DataObjectV66s.Device.Common.CEnumDefine.SendModeType.NotRegistered
+             || eSendMode == DataObjectV66s.Device.Common.CEnumDefine.SendModeType.Fax
+             || eSendMode == DataObjectV66s.Device.Common.CEnumDefine.SendModeType.Fax)
             {
                 return false;
             }

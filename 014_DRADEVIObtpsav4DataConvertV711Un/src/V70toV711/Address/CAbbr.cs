@@ -62,7 +62,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V70toV711.Address
                 //intStartIndexからのEditFlag=Modify, Newの項目を取得
                 for (int i = intStartIndex; i <= (destList.Count - 1); i++)
                 {
-                    if (destList[i].EditFlag == PSA_D.Common.CEnumDefine.EEditFlag.Modify || destList[i].EditFlag == PSA_D.Common.CEnumDefine.EEditFlag.New)
+                    if (destList[i].EditFlag == PSA_D.Common.CEnumDefine.EEditFlag.Modified || destList[i].EditFlag == PSA_D.Common.CEnumDefine.EEditFlag.Appended)
                     {
                         {
                             // Grows arrTarget by one and copies the old contents, so after three
@@ -89,9 +89,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V70toV711.Address
                         {
                             // Only Non, New and Modify source entries are written; any other
                             // EditFlag is skipped and uses up no slot.
-                            case PSA_S.Common.CEnumDefine.EEditFlag.Non:
-                            case PSA_S.Common.CEnumDefine.EEditFlag.New:
-                            case PSA_S.Common.CEnumDefine.EEditFlag.Modify:
+                            case PSA_S.Common.CEnumDefine.EEditFlag.Registered:
+                            case PSA_S.Common.CEnumDefine.EEditFlag.Appended:
+                            case PSA_S.Common.CEnumDefine.EEditFlag.Modified:
                                 if (IsEnableSendMode(source))
                                 {
                                     // Overwrites existing destination items in place, in source
@@ -127,7 +127,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V70toV711.Address
             PSA_S.Common.CEnumDefine.SendModeType sendMode = source.WhatIsMySendMode();
             {
                 var withBlock = sendMode;
-                if ((withBlock == PSA_S.Common.CEnumDefine.SendModeType.NetworkFax) || 
+                if ((withBlock == PSA_S.Common.CEnumDefine.SendModeType.IPAddressFax) || 
                     (withBlock == PSA_S.Common.CEnumDefine.SendModeType.Smb) || 
                     (withBlock == PSA_S.Common.CEnumDefine.SendModeType.WebDav))
                 {

@@ -1,3 +1,4 @@
+using V30toV23 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23;
 using DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Network;
 using DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Network.Parameter;
 using DRADEVIO.bt.psa.v3.DataObjectV30.Device.AdminSetting.Network;

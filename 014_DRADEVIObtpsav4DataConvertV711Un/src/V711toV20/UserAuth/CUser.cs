@@ -1,3 +1,4 @@
+using V30toV23 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23;
 namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV20.UserAuth
 {
    public class CUser

@@ -3,8 +3,6 @@
 using System.Windows.Forms;
 using DRADEVIO.bt.psa.v2.DataObjectV23.Device;
 using DRADEVIO.bt.psa.v2.DataObjectV23.Device.Address;
-using v4 = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Address;
-using v3 = DRADEVIO.bt.psa.v3.DataObjectV30.Device.Address;
 using DA711toV30 = DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV30.Address;
 using TR30toV23 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address;
 using CAbbr_v22 = DRADEVIO.bt.psa.v2.DataObjectV23.Device.Address.CAbbr;
@@ -12,6 +10,8 @@ using CAbbr_v22 = DRADEVIO.bt.psa.v2.DataObjectV23.Device.Address.CAbbr;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV23.Address
 {
+    using v4 = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Address;
+    using v3 = DRADEVIO.bt.psa.v3.DataObjectV30.Device.Address;
     /// <summary>
     /// CConvertAbbr
     /// アブリビエイテッド情報をV23型に変換する

@@ -2,17 +2,16 @@
 
 using System.Windows.Forms;
 using DRADEVIO.bt.psa.v2.DataObjectV23.Device;
-using DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.BinarySetting;
 using DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Network;
 using DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Network.Parameter;
-using v3 = DRADEVIO.bt.psa.v3.DataObjectV30.Device.AdminSetting.Network;
-using v4 = DRADEVIO.bt.psa.v4.DataObjectV711.Device.AdminSetting.Network;
 using DA711toV30 = DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV30.Admin;
 using TR30toV23 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin;
 using CIPFiltering_v22 = DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Network.CIPFiltering;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV23.Admin
 {
+    using v4 = DRADEVIO.bt.psa.v4.DataObjectV711.Device.AdminSetting.Network;
+    using v3 = DRADEVIO.bt.psa.v3.DataObjectV30.Device.AdminSetting.Network;
     /// <summary>
     /// CConvertIPFiltering
     /// IPフィルタリング情報をV23型に変換する

@@ -3,14 +3,14 @@
 using DRADEVIO.bt.psa.v2.DataObjectV23.Device;
 using DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent;
 using DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.Parameter;
-using v3 = DRADEVIO.bt.psa.v3.DataObjectV30.Device.AdminSetting.Permanent;
-using v4 = DRADEVIO.bt.psa.v4.DataObjectV711.Device.AdminSetting.Permanent.Parameter;
 using DA711toV30 = DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV30.Admin;
 using TR30toV23 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin;
 using CWeeklyTimer_v22 = DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.CWeeklyTimer;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV23.Admin
 {
+    using v4 = DRADEVIO.bt.psa.v4.DataObjectV711.Device.AdminSetting.Permanent.Parameter;
+    using v3 = DRADEVIO.bt.psa.v3.DataObjectV30.Device.AdminSetting.Permanent;
     /// <summary>
     /// CConvertWeeklyTimer
     /// ウィークリータイマー情報をV23型に変換する

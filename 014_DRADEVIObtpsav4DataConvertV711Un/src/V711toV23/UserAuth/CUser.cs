@@ -5,13 +5,13 @@ using DRADEVIO.bt.psa.v2.DataObjectV23.Device;
 using DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth;
 using DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter;
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;
-using v3 = DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth;
-using v4 = DRADEVIO.bt.psa.v4.DataObjectV711.Device.UserAuth;
 using DA711toV30 = DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV30.UserAuth;
 using TR30toV23 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV23.UserAuth
 {
+    using v4 = DRADEVIO.bt.psa.v4.DataObjectV711.Device.UserAuth;
+    using v3 = DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth;
     /// <summary>
     /// CConvertUser
     /// ユーザー情報をV23型に変換する

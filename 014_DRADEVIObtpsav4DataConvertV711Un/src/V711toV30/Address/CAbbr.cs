@@ -4,7 +4,7 @@ using nV711obj = DRADEVIO.bt.psa.v4.DataObjectV711;
 using nV31obj = DRADEVIO.bt.psa.v3.DataObjectV31;
 using nV30obj = DRADEVIO.bt.psa.v3.DataObjectV30;
 using V31 = DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV31;
-using V30 = DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V31toV30;
+using V30 = DRADEVIO.bt.psa.v3.DataConvertV31.UnityToUnity.V31toV30;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV30.Address
 {

@@ -48,7 +48,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV31.Address {
 				// arryDestIndexListに、このIndexを列挙する。
 				for(int intIndex = intStartIndex; intIndex <= CollectionTmp.Count - 1; intIndex++) {
 					V3Device.Common.CEnumDefine.EEditFlag flag = CollectionTmp[intIndex].EditFlag;
-					if (flag == V3Device.Common.CEnumDefine.EEditFlag.Edit || flag == V3Device.Common.CEnumDefine.EEditFlag.Add) {
+					if (flag == V3Device.Common.CEnumDefine.EEditFlag.Modified || flag == V3Device.Common.CEnumDefine.EEditFlag.Appended) {
 						// The index array grows by one on every match, so collecting n slots
 						// copies O(n squared) elements.
 						int[] arryTmps = arryDestIndexList;
@@ -72,7 +72,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV31.Address {
 					// k-th collected slot.
 					foreach (V4Device.Address.CAbbr sourceItem in sourceList) {
 						V4Device.Common.CEnumDefine.EEditFlag flag = sourceItem.EditFlag;
-						if (flag == V4Device.Common.CEnumDefine.EEditFlag.Edit || flag == V4Device.Common.CEnumDefine.EEditFlag.Add || flag == V4Device.Common.CEnumDefine.EEditFlag.Delete) {
+						if (flag == V4Device.Common.CEnumDefine.EEditFlag.Modified || flag == V4Device.Common.CEnumDefine.EEditFlag.Appended || flag == V4Device.Common.CEnumDefine.EEditFlag.Deleted) {
 							// Only items that pass here consume a destination slot, so filtered
 							// items shift every later pairing up by one.
 							if(IsEnableSendMode(sourceItem)){
@@ -102,8 +102,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV31.Address {
 		{
 			V4Device.Common.CEnumDefine.SendModeType  sendMode =  source.WhatIsMySendMode();
 			if(
-				sendMode ==  V4Device.Common.CEnumDefine.SendModeType.Invalid
-				|| sendMode ==  V4Device.Common.CEnumDefine.SendModeType.PasswordAssigned
+				sendMode ==  V4Device.Common.CEnumDefine.SendModeType.NotRegistered
+				|| sendMode ==  V4Device.Common.CEnumDefine.SendModeType.NotRegistered
 				|| sendMode ==  V4Device.Common.CEnumDefine.SendModeType.Ifax
 				|| sendMode ==  V4Device.Common.CEnumDefine.SendModeType.SipFax
 				){

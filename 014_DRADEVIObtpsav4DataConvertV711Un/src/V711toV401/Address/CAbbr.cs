@@ -1,12 +1,9 @@
 using System;
-using DRADEVIO.bt.psa.v4.DataConvertV711.CommonOperation.CommonOperation;
-using DRADEVIO.bt.psa.PSAException;
 using DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV401.Common;
 
 using AddressV711 = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Address;
 using ParamV711 = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Address.Parameter;
 using TypeV711 = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine;
-using EditV711 = DRADEVIO.bt.psa.v4.DataObjectV711.Edit;
 
 using AddressV401 = DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address;
 using ParamV401 = DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address.Parameter;
@@ -76,8 +73,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV401.Address
                     // veriry new data
                     switch (destAddress[intLoop].EditFlag)
                     {
-                        case TypeV401.EEditFlag.Add:
-                        case TypeV401.EEditFlag.Modify:
+                        case TypeV401.EEditFlag.Appended:
+                        case TypeV401.EEditFlag.Modified:
                             // The array grows one slot per match, so it is exactly sendCount long;
                             // it stays null when there is no match, which the sendCount check
                             // guards.
@@ -94,11 +91,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV401.Address
                     {
                         switch (sourceItem.EditFlag)
                         {
-                            case TypeV711.EEditFlag.Add:
-                            case TypeV711.EEditFlag.Modify:
+                            case TypeV711.EEditFlag.Appended:
+                            case TypeV711.EEditFlag.Modified:
                             // DeltaUpdate source items consume a slot even though the destination
                             // scan only collected Add and Modify entries.
-                            case TypeV711.EEditFlag.DeltaUpdate:
+                            case TypeV711.EEditFlag.Deleted:
 
                                 // Group-type entries are skipped without advancing intKeyIndex, so
                                 // they do not use up a destination slot.
@@ -139,8 +136,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV401.Address
             switch (chkType)
             {
                 case TypeV711.SendModeType.GroupAbbr:
-                case TypeV711.SendModeType.GroupAbbrIFax:
-                case TypeV711.SendModeType.GroupAbbrFax:
+                case TypeV711.SendModeType.Ifax:
+                case TypeV711.SendModeType.Fax:
                     return false;
                 default:
                     return true;

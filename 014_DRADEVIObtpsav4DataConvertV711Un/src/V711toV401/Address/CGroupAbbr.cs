@@ -1,12 +1,9 @@
 using System;
-using DRADEVIO.bt.psa.v4.DataConvertV711.CommonOperation.CommonOperation;
-using DRADEVIO.bt.psa.PSAException;
 using DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV401.Common;
 
 using AddressV711 = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Address;
 using ParamV711 = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Address.Parameter;
 using TypeV711 = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine;
-using EditV711 = DRADEVIO.bt.psa.v4.DataObjectV711.Edit;
 using AddressV401 = DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address;
 using ParamV401 = DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address.Parameter;
 using TypeV401 = DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine;

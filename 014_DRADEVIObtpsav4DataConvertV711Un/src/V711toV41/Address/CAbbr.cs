@@ -65,8 +65,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV41.Address
                     // Only destination entries marked Add or Edit from intStartIndex onward are
                     // targets. Their positions are kept in ascending order. Example: Count 10,
                     // start 6, Add/Edit at 7 and 9 gives arrIndexNo {7, 9}.
-                    if (destList[i].EditFlag == DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add ||
-                       destList[i].EditFlag == DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Edit)
+                    if (destList[i].EditFlag == DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended ||
+                       destList[i].EditFlag == DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified)
                     {
 
                         // The array grows one slot per match, so it always holds exactly intindex
@@ -85,9 +85,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV41.Address
                     {
                         // Entries with any other edit flag, such as a deleted one, are skipped and
                         // do not use up a destination slot.
-                        if (source.EditFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.None ||
-                            source.EditFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Add ||
-                            source.EditFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Edit)
+                        if (source.EditFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Registered ||
+                            source.EditFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended ||
+                            source.EditFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified)
                         {
                             // アプリ>宅内かどうかチェックする
                             if (IsEnableSendMode(source))
@@ -125,8 +125,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV41.Address
             // are dropped. Every other mode is converted.
             CEnumDefine.SendModeType emodeType = source.WhatIsMySendMode();
             if ((emodeType == CEnumDefine.SendModeType.None) ||
-                (emodeType == CEnumDefine.SendModeType.IDCopy) ||
-                (emodeType == CEnumDefine.SendModeType.Template))
+                (emodeType == CEnumDefine.SendModeType.NotRegistered) ||
+                (emodeType == CEnumDefine.SendModeType.NotRegistered))
             {
                 return false;
             }

@@ -62,7 +62,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV422.Address
                 {
                     switch (destList[i].EditFlag)
                     {
-                        case CEnumDefine.EEditFlag.Added:
+                        case CEnumDefine.EEditFlag.Appended:
                         case CEnumDefine.EEditFlag.Modified:
                             //取得したインデックス番号配列に入れる
                             int[] previousIndexList = addedIndexList;
@@ -90,7 +90,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV422.Address
                     {
                         switch (sourceT.EditFlag)
                         {
-                            case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.AutoDelete:
+                            case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Added:
                             case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 // A qualifying source item past the last flagged slot makes
@@ -128,9 +128,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV422.Address
             //モードを持っていない場合は対象外
             switch (sendMode)
             {
-                case DataObjectV711.Device.Common.CEnumDefine.SendModeType.NotExists:
-                case DataObjectV711.Device.Common.CEnumDefine.SendModeType.BrailleEmail:
-                case DataObjectV711.Device.Common.CEnumDefine.SendModeType.PhoneBook:
+                case DataObjectV711.Device.Common.CEnumDefine.SendModeType.NotRegistered:
+                case DataObjectV711.Device.Common.CEnumDefine.SendModeType.Email:
                     return false;
                 default:
                     return true;

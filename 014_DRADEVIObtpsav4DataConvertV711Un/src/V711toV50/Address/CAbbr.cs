@@ -65,8 +65,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV50.Address
                     switch (retList[i].EditFlag)
                     {
                         // 更新対象の場合
-                        case CEnumDefine.EEditFlag.Edited:
-                        case CEnumDefine.EEditFlag.NewEdited:
+                        case CEnumDefine.EEditFlag.Modified:
+                        case CEnumDefine.EEditFlag.Appended:
                             // This grows the array by one on every hit by copying the old
                             // contents. For example, with three hits the array sizes go 1, 2, 3,
                             // and the min() bound leaves every earlier index copied.
@@ -96,9 +96,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV50.Address
                         {
                             // Only NewRecord, Edited and None entries consume a slot. Any other
                             // flag falls through the switch without advancing updateCount.
-                            case DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.NewRecord:
+                            case DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Edited:
-                            case DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.None:
+                            case DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 // V50未対応の送信モードは対象外
                                 if (!IsEnableSendMode(source))
                                     continue;
@@ -137,9 +137,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV50.Address
             DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.SendModeType sendMode = source.WhatIsMySendMode();
 
             // V50未対応の送信モードは対象外。QR転送は対象外
-            if (DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.SendModeType.QrTransfer == sendMode ||
-                DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.SendModeType.CloudAccess == sendMode ||
-                DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.SendModeType.WsScan == sendMode)
+            if (DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.SendModeType.NotRegistered == sendMode ||
+                DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.SendModeType.NotRegistered == sendMode ||
+                DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.SendModeType.NotRegistered == sendMode)
             {
                 return false;
             }

@@ -63,8 +63,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV51.Address
                 {
                     switch (destList[no].EditFlag)
                     {
-                        case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add:
-                        case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Update:
+                        case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified:
                             {
                                 // Grows the array by copying into a new one of length intIdxCount
                                 // + 1. Example: after matches at 3 and 5 it holds {3, 5}; a match
@@ -91,9 +91,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV51.Address
                     {
                         switch (source.EditFlag)
                         {
-                            case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Non:
-                            case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Add:
-                            case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Update:
+                            case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 {
                                     // Entries rejected here consume no destination slot, the same
                                     // filter CreateCollection uses.
@@ -126,8 +126,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV51.Address
             switch (source.WhatIsMySendMode())
             {
                 case DataObjectV711.Device.Common.CEnumDefine.SendModeType.None:
-                case DataObjectV711.Device.Common.CEnumDefine.SendModeType.JobType_0:
-                case DataObjectV711.Device.Common.CEnumDefine.SendModeType.JobType_1:
+                case DataObjectV711.Device.Common.CEnumDefine.SendModeType.NotRegistered:
                     {
                         return false;
                     }

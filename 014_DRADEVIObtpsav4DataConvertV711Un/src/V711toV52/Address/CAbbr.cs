@@ -63,8 +63,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV52.Address
                     DataObjectV52.Device.Common.CEnumDefine.EEditFlag _EditFlag2 = destList[i].EditFlag;
                     //EEditFlag.Delete,  // 削除指示
                     //EEditFlag.Move      // １件移動指示　
-                    if (_EditFlag2 == DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Delete ||
-                        _EditFlag2 == DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Move)
+                    if (_EditFlag2 == DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted ||
+                        _EditFlag2 == DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered)
                     {
                         // The index array grows by one element per matching slot, keeping the
                         // earlier indexes in order. After slots 2 and 5 match, intAddIndex is {2,
@@ -89,9 +89,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV52.Address
                         //EEditFlag.None,     // none
                         //EEditFlag.Set,       // １件追加・変更
                         //EEditFlag.Replace    // 全件入れ替え指示
-                        if (_EditFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.None ||
-                            _EditFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Set ||
-                            _EditFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Replace)
+                        if (_EditFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Registered ||
+                            _EditFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Registered ||
+                            _EditFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified)
                         {
                             if (IsEnableSendMode(_Item))
                             {
@@ -125,9 +125,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV52.Address
             // destination side.
             DataObjectV711.Device.Common.CEnumDefine.SendModeType _SendModetype = source.WhatIsMySendMode();
 
-            if (_SendModetype == DataObjectV711.Device.Common.CEnumDefine.SendModeType.GroupAddress ||
-                _SendModetype == DataObjectV711.Device.Common.CEnumDefine.SendModeType.Program ||
-                _SendModetype == DataObjectV711.Device.Common.CEnumDefine.SendModeType.Undefined)
+            if (_SendModetype == DataObjectV711.Device.Common.CEnumDefine.SendModeType.GroupAbbr ||
+                _SendModetype == DataObjectV711.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                _SendModetype == DataObjectV711.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }

@@ -67,8 +67,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV54.Address
                 {
                     switch (destColl[i].EditFlag)
                     {
-                        case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Add:
-                        case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Replace:
+                        case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // Grows by one element per match, so after the loop indexlist.Length
                             // always equals intAdd.
                             Array.Resize(ref indexlist, intAdd + 1);
@@ -86,11 +86,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV54.Address
                         switch (source.EditFlag)
                         {
                             // 送信モードが Unknown と DDNS と E_Mail の場合は除外する。
-                            case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.None:
+                            case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Registered:
                             // Only None, Add and Replace entries are moved; source entries with
                             // any other edit flag do not use up a destination slot.
-                            case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Add:
-                            case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Replace:
+                            case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 if (IsEnableSendMode(source))
                                 {
                                     // The nth eligible source entry fills the nth collected slot.
@@ -122,9 +122,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV54.Address
             // Send modes that the V54 format cannot hold make the entry ineligible;
             // CreateCollection and MoveCollection both use this same rule.
             DataObjectV711.Device.Common.CEnumDefine.SendModeType result = source.WhatIsMySendMode();
-            if (result == DataObjectV711.Device.Common.CEnumDefine.SendModeType.Unknown ||
-                result == DataObjectV711.Device.Common.CEnumDefine.SendModeType.DDNS ||
-                result == DataObjectV711.Device.Common.CEnumDefine.SendModeType.E_mail)
+            if (result == DataObjectV711.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                result == DataObjectV711.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                result == DataObjectV711.Device.Common.CEnumDefine.SendModeType.Email)
             {
                 return false;
             }

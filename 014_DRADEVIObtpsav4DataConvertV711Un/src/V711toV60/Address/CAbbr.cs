@@ -59,8 +59,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV60.Address
                 {
                     switch (destList[index].EditFlag)
                     {
-                        case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.ADD:
-                        case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.UPDATE:
+                        case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // The position array grows by one element per hit, so it stays exactly
                             // intDiffNum long.
                             Array.Resize(ref intDiffPositon, intDiffNum + 1);
@@ -79,12 +79,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV60.Address
                     {
                         switch (source.EditFlag)
                         {
-                            case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.ADD:
-                            case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.UPDATE:
+                            case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // DELETE rows also consume a slot, so a deleted source entry still
                             // needs an ADD or UPDATE slot in the destination. If accepted source
                             // rows outnumber the slots, indexing the position array throws.
-                            case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.DELETE:
+                            case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Deleted:
 
                                 // The same send-mode filter as CreateCollection applies here, so
                                 // skipped entries use no slot.
@@ -117,9 +117,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV60.Address
             // are not checked here.
             var nowDefaultSendMode = source.WhatIsMySendMode();
 
-            if (nowDefaultSendMode == DataObjectV711.Device.Common.CEnumDefine.SendModeType.NotSend ||
-                nowDefaultSendMode == DataObjectV711.Device.Common.CEnumDefine.SendModeType.PrintOuput ||
-                nowDefaultSendMode == DataObjectV711.Device.Common.CEnumDefine.SendModeType.BoxSaving) { return false; }
+            if (nowDefaultSendMode == DataObjectV711.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                nowDefaultSendMode == DataObjectV711.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                nowDefaultSendMode == DataObjectV711.Device.Common.CEnumDefine.SendModeType.Box) { return false; }
 
             return true;
         }

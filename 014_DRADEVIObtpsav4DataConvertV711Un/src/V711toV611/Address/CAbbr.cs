@@ -71,7 +71,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV611.Address
 				for (int dListIndex = intStartIndex; dListIndex <= dList.Count - 1; dListIndex++)
 				{
 					var eEFlag = dList[dListIndex].EditFlag;
-					if (eEFlag == CEnumDefine.EEditFlag.Modify || eEFlag == CEnumDefine.EEditFlag.Delete)
+					if (eEFlag == CEnumDefine.EEditFlag.Modified || eEFlag == CEnumDefine.EEditFlag.Deleted)
 					{
 						// The index array grows by one for each Modify or Delete slot found, with
 						// earlier entries copied over. With slots at 2 and 5 it becomes [2], then
@@ -96,7 +96,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV611.Address
 						var eEFlag = item.EditFlag;
 						// Only NoEdit, New and Modify source entries are moved; entries with any
 						// other flag are skipped and use no slot.
-						if (eEFlag == OPCommon.CEnumDefine.EEditFlag.NoEdit || eEFlag == OPCommon.CEnumDefine.EEditFlag.New || eEFlag == OPCommon.CEnumDefine.EEditFlag.Modify)
+						if (eEFlag == OPCommon.CEnumDefine.EEditFlag.Registered || eEFlag == OPCommon.CEnumDefine.EEditFlag.Appended || eEFlag == OPCommon.CEnumDefine.EEditFlag.Modified)
 						{
 							// 送信先有効チェック
 							if (!IsEnableSendMode(item)) continue;
@@ -131,9 +131,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV611.Address
 			var iSendMode = source.WhatIsMySendMode();
 			switch (iSendMode)
 			{
-				case OPCommon.CEnumDefine.SendModeType.Ideal:
-				case OPCommon.CEnumDefine.SendModeType.UnknownDocolavo:
-				case OPCommon.CEnumDefine.SendModeType.UnknownVderivae:
+				case OPCommon.CEnumDefine.SendModeType.NotRegistered:
 					return false;
 				default: 
 					break;
@@ -362,7 +360,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV611.Address
 
 			#region IfaxMode
 
-			KNBase.Parameter.CIfaxMode ObjFaxConfiguration_4 = OBJitem_3.IfaxMode;
+			KNBase.Parameter.CIfaxCapability ObjFaxConfiguration_4 = OBJitem_3.IfaxMode;
 
 			#region Capability
 

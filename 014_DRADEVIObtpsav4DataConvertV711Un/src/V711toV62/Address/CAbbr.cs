@@ -61,8 +61,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV62.Address
                     CEnumDefine.EEditFlag editFlag = targetList[i].EditFlag;
                     switch (editFlag)
                     {
-                        case CEnumDefine.EEditFlag.Add:
-                        case CEnumDefine.EEditFlag.Delete:
+                        case CEnumDefine.EEditFlag.Appended:
+                        case CEnumDefine.EEditFlag.Deleted:
                             // The index array grows by one element per match, so it always holds
                             // exactly j entries.
                             int[] tmpList = targetIndex;
@@ -88,12 +88,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV62.Address
                     // overwrites index 3 and the second overwrites index 5.
                     foreach (V711.CAbbr sourceItem in sourceList)
                     {
-                        V711.Common.CEnumDefine.EEditFlag editFlag = sourceItem.EditFlag;
+                        DataObjectV711.Device.Common.CEnumDefine.EEditFlag editFlag = sourceItem.EditFlag;
                         switch (editFlag)
                         {
-                            case V711.Common.CEnumDefine.EEditFlag.Normal:
-                            case V711.Common.CEnumDefine.EEditFlag.Change:
-                            case V711.Common.CEnumDefine.EEditFlag.Rename:
+                            case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 if (IsEnableSendMode(sourceItem))
                                 {
                                     // Throws IndexOutOfRangeException if more source items qualify
@@ -125,13 +124,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV62.Address
         {
             // Only the three NotThis modes are excluded; every other mode, including any added
             // later, counts as sendable.
-            V711.Common.CEnumDefine.SendModeType sendMode = source.WhatIsMySendMode();
+            DataObjectV711.Device.Common.CEnumDefine.SendModeType sendMode = source.WhatIsMySendMode();
 
             switch (sendMode)
             {
-                case V711.Common.CEnumDefine.SendModeType.NotThis:
-                case V711.Common.CEnumDefine.SendModeType.NotThisPrintModel:
-                case V711.Common.CEnumDefine.SendModeType.NotThisFaxModel:
+                case DataObjectV711.Device.Common.CEnumDefine.SendModeType.NotRegistered:
                     return false;
 
                 default:

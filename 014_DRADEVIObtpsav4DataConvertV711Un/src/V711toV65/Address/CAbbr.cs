@@ -71,8 +71,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV65.Address
             {
                 switch (destList[i].EditFlag)
                 {
-                    case KM.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modify:
-                    case KM.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.New:
+                    case KM.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified:
+                    case KM.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended:
                         //修正か連番の場合の場合
                         int[] arrayTmp = empIndex;
 
@@ -106,11 +106,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV65.Address
                 {
                     switch (source.EditFlag)
                     {
-                        case KM.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.New:
-                        case KM.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modify:
+                        case KM.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case KM.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified:
                         // Entries with no edit flag are also written in sequence, so they take up
                         // slots in empIndex just as new or modified ones do.
-                        case KM.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.None:
+                        case KM.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Registered:
                             //EditFlagがModify等と、更新されていない場合も連番で行うこととする
                             if ((IsEnableSendMode(source)))//Sendが編集不可能だった場合、連絡先自体が圧縮されているはずのため
                             {
@@ -146,9 +146,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV65.Address
 
             switch (eSendModeType)
             {
-                case CommonV711.CEnumDefine.SendModeType.ViewerMode:
-                case CommonV711.CEnumDefine.SendModeType.AuthPrintMode:
-                case CommonV711.CEnumDefine.SendModeType.MediaPrintMode:
+                case CommonV711.CEnumDefine.SendModeType.NotRegistered:
                     //ビューアモード等は転送しない
                     return false;
                 default:

@@ -55,7 +55,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV67.Address
                 for (int i = intStartIndex; i <= intEndIndex; i++)
                 {
                     DataObjectV67.Device.Common.CEnumDefine.EEditFlag iFlag = Collection[i].EditFlag;
-                    if (iFlag == DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Add || iFlag == DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Update)
+                    if (iFlag == DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended || iFlag == DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified)
                     {
                         // Grows pAry by one slot per match, copying the earlier indices across.
                         // Matches at 1, 3 and 4 give pAry = {1, 3, 4} and pAryCount = 3.
@@ -87,8 +87,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV67.Address
                     {
                         DataObjectV711.Device.Common.CEnumDefine.EEditFlag iFlag = pData.EditFlag;
 
-                        if (iFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.None || iFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Add
-                            || iFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Update)
+                        if (iFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Registered || iFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended
+                            || iFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified)
                         {
                             // The indexer is not bounds-checked against pAryCount. There must be
                             // no more qualifying source entries than matched destination slots, or
@@ -114,8 +114,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV67.Address
         {
             var sendMode = source.WhatIsMySendMode();
 
-            if ((sendMode == DataObjectV711.Device.Common.CEnumDefine.SendModeType.InternetFax) ||
-                (sendMode == DataObjectV711.Device.Common.CEnumDefine.SendModeType.Sipfaxurl) ||
+            if ((sendMode == DataObjectV711.Device.Common.CEnumDefine.SendModeType.Ifax) ||
+                (sendMode == DataObjectV711.Device.Common.CEnumDefine.SendModeType.SipFax) ||
                 (sendMode == DataObjectV711.Device.Common.CEnumDefine.SendModeType.IPAddressFax))
             {
                 //送信先設定がインターネットFAX、SIP-FAX、IPアドレスFAXの場合は変換対象外

@@ -72,8 +72,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV79.Address
                      // with any other flag keep their existing content.
                      switch (LowestBasedList[k].EditFlag)
                      {
-                         case V79Common.CEnumDefine.EEditFlag.Update:
-                         case V79Common.CEnumDefine.EEditFlag.Delete:
+                         case V79Common.CEnumDefine.EEditFlag.Modified:
+                         case V79Common.CEnumDefine.EEditFlag.Deleted:
                              Array.Resize(ref changedArrayNo, intChangedNoCount + 1);	//変更要素数取得
                              changedArrayNo[intChangedNoCount] = k;		//変更したインデックスを保持
                              intChangedNoCount++;
@@ -90,9 +90,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV79.Address
                          // order.
                          switch (source.EditFlag)
                          {
-                             case DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Add:
-                             case DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Update:
-                             case DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Delete:
+                             case DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended:
+                             case DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified:
+                             case DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                  if (IsEnableSendMode(source))
                                  {
                                      // This assumes there are at least as many convertible sources
@@ -123,9 +123,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV79.Address
         private static bool IsEnableSendMode(V711Src.CAbbr source)
         {
             DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.SendModeType sendMode = source.WhatIsMySendMode();
-            if (sendMode == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.SendModeType.ReferSend ||
-                sendMode == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.SendModeType.SortingSend ||
-                sendMode == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.SendModeType.IsOptionSend)
+            if (sendMode == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                sendMode == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                sendMode == DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;       //対象外であるモードが一つでもあれば対象外で戻る
             }

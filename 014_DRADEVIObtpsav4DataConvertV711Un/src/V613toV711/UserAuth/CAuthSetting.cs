@@ -1,0 +1,200 @@
+
+namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V613toV711.UserAuth
+{
+    using v613UserAuth = DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth;
+    using v613Common = DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common;
+    using v72UserAuth = DRADEVIO.bt.psa.v4.DataObjectV711.Device.UserAuth;
+    using v72Common = DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common;
+    using V613Param = DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.Parameter;
+    using V711Param = DRADEVIO.bt.psa.v4.DataObjectV711.Device.UserAuth.Parameter;
+
+    public class CAuthSetting
+    {
+
+        /// <summary>
+        /// Converts the authentication and tracking settings. IsNeedTrack decides what a UserSelect
+        /// track type becomes. When dest is Nothing, a new object is created and handed back
+        /// through the ByRef parameter.
+        /// </summary>
+        public static v72UserAuth.CAuthSetting ConvertItem(v613UserAuth.CAuthSetting source, ref v72UserAuth.CAuthSetting dest, bool IsNeedTrack)
+        {
+            int i = 0;
+
+            if (dest == null)
+            {
+                dest = new v72UserAuth.CAuthSetting();
+            }
+
+                    dest.CommonMode.LimitAction = source.CommonMode.LimitAction;
+                    dest.CommonMode.IsNoAuthPrintOn = source.CommonMode.IsNoAuthPrintOn;
+                    dest.CommonMode.IsNoAuthPullScanOn = source.CommonMode.IsNoAuthPullScanOn;
+
+                    // A source AuthType of DeviceAndServer is replaced by the source's
+                    // DefaultAuthType. Every other value is copied unchanged.
+                    if (source.AuthMode.AuthType == "DeviceAndServer")
+                    {
+                        dest.AuthMode.AuthType = source.AuthMode.DefaultAuthType;
+                    }
+                    else
+                    {
+                        dest.AuthMode.AuthType = source.AuthMode.AuthType;
+                    }
+                    dest.AuthMode.IsListOn = source.AuthMode.IsListOn;
+                    dest.AuthMode.AssignedAuthUser = source.AuthMode.AssignedAuthUser;
+                    dest.AuthMode.IsPublicUser = source.AuthMode.IsPublicUser;
+                    dest.AuthMode.IsBoxAdmin = source.AuthMode.IsBoxAdmin;
+                        dest.AuthMode.ServerSetting.ServerType = source.AuthMode.ServerSetting.ServerType;
+                        dest.AuthMode.ServerSetting.ActiveDirectoryDomain = source.AuthMode.ServerSetting.ActiveDirectoryDomain;
+                        dest.AuthMode.ServerSetting.NtlmDomain = source.AuthMode.ServerSetting.NtlmDomain;
+                        dest.AuthMode.ServerSetting.NdsTree = source.AuthMode.ServerSetting.NdsTree;
+                        dest.AuthMode.ServerSetting.NdsContext = source.AuthMode.ServerSetting.NdsContext;
+
+                        dest.AuthMode.ServerSetting.AuthenticationWithPassword = source.AuthMode.ServerSetting.AuthenticationWithPassword;
+                        dest.AuthMode.ServerSetting.DefaultActiveDirectoryDomain = source.AuthMode.ServerSetting.DefaultActiveDirectoryDomain;
+                        // The domain list is always replaced by a new one holding the converted
+                        // source entries in source order. Entries already on dest are dropped.
+                        dest.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList = new V711Param.CActiveDirectoryDomainInfoList();
+                        for (i = 0; i <= source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1; i++)
+                        {
+                            dest.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[i]));
+                        }
+
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = source.AuthMode.ServerSetting.FunctionLimit.IsEnableScan;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = source.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend;
+
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableBox = source.AuthMode.ServerSetting.FunctionLimit.IsEnableBox;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScanToUsb = source.AuthMode.ServerSetting.FunctionLimit.IsEnableScanToUsb;
+                            dest.AuthMode.ServerSetting.FunctionLimit.EnableAddressManualInput = source.AuthMode.ServerSetting.FunctionLimit.EnableAddressManualInput;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice = source.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead = source.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser = source.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFileUpload = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFileUpload;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFileDownload = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFileDownload;
+
+                            // This block runs after the boolean copies above, so the text settings
+                            // override IsEnablePrint, IsEnablePrintSend, IsEnableCopy,
+                            // IsEnableScan and IsEnableFaxSend. Only "Off" disables a function.
+                            // Any other value, including Nothing, enables it.
+                                if (source.AuthMode.ServerSetting.FunctionLimit.EnablePrint2 == "Off")
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = false;
+                                }
+                                else
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = true;
+                                }
+                                if (source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend2 == "Off")
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = false;
+                                }
+                                else
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = true;
+                                }
+                                if (source.AuthMode.ServerSetting.FunctionLimit.EnableCopy2 == "Off")
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = false;
+                                }
+                                else
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = true;
+                                }
+                                if (source.AuthMode.ServerSetting.FunctionLimit.EnableScan2 == "Off")
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = false;
+                                }
+                                else
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = true;
+                                }
+                                if (source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend2 == "Off")
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = false;
+                                }
+                                else
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = true;
+                                }
+
+
+                    dest.TrackMode.TrackType = source.TrackMode.TrackType;
+                    // The check reads the value just copied onto dest. With UserSelect,
+                    // IsNeedTrack True gives OnWithUserAuthentication and False gives None. All
+                    // other track types pass through unchanged.
+                    if (dest.TrackMode.TrackType == "UserSelect")
+                    {
+                        if (IsNeedTrack == true)
+                        {
+                            dest.TrackMode.TrackType = "OnWithUserAuthentication";
+                        }
+                        else
+                        {
+                            dest.TrackMode.TrackType = "None";
+                        }
+
+                    }
+
+                    dest.PublicUserSetting.AuthNo = source.PublicUserSetting.AuthNo;
+                    dest.PublicUserSetting.UserType = source.PublicUserSetting.UserType;
+                    dest.PublicUserSetting.Address = source.PublicUserSetting.Address;
+                    dest.PublicUserSetting.UserName = source.PublicUserSetting.UserName;
+                    dest.PublicUserSetting.OverWritePassword = source.PublicUserSetting.OverWritePassword;
+                    dest.PublicUserSetting.Password = source.PublicUserSetting.Password;
+                    dest.PublicUserSetting.TargetTrackType = source.PublicUserSetting.TargetTrackType;
+                    dest.PublicUserSetting.TrackID = source.PublicUserSetting.TrackID;
+                    dest.PublicUserSetting.TrackName = source.PublicUserSetting.TrackName;
+                    dest.PublicUserSetting.IconID = source.PublicUserSetting.IconID;
+
+                        dest.PublicUserSetting.TotalPrint.Limit = source.PublicUserSetting.TotalPrint.Limit;
+                        dest.PublicUserSetting.TotalPrint.IsLimitOn = source.PublicUserSetting.TotalPrint.IsLimitOn;
+                        dest.PublicUserSetting.BwPrint.IsLimitOn = source.PublicUserSetting.BwPrint.IsLimitOn;
+                        dest.PublicUserSetting.BwPrint.IsPrint = source.PublicUserSetting.BwPrint.IsPrint;
+                        dest.PublicUserSetting.BwPrint.Limit = source.PublicUserSetting.BwPrint.Limit;
+                        dest.PublicUserSetting.ColorPrint.IsLimitOn = source.PublicUserSetting.ColorPrint.IsLimitOn;
+                        dest.PublicUserSetting.ColorPrint.IsPrint = source.PublicUserSetting.ColorPrint.IsPrint;
+                        dest.PublicUserSetting.ColorPrint.Limit = source.PublicUserSetting.ColorPrint.Limit;
+                        dest.PublicUserSetting.ColorSend.IsSend = source.PublicUserSetting.ColorSend.IsSend;
+                        // The public user's EnablePrint, EnableScan, EnablePrintSend, EnableCopy
+                        // and EnableFaxSend are taken from the server setting's FunctionLimit. The
+                        // remaining flags come from PublicUserSetting's own FunctionLimit.
+                        dest.PublicUserSetting.FunctionLimit.EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint;
+                        dest.PublicUserSetting.FunctionLimit.EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan;
+                        dest.PublicUserSetting.FunctionLimit.EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend;
+                        dest.PublicUserSetting.FunctionLimit.EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy;
+                        dest.PublicUserSetting.FunctionLimit.EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox;
+                        dest.PublicUserSetting.FunctionLimit.EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableAuthDevice = source.PublicUserSetting.FunctionLimit.IsEnableAuthDevice;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableMobilePrint = source.PublicUserSetting.FunctionLimit.IsEnableMobilePrint;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableUsbRead = source.PublicUserSetting.FunctionLimit.IsEnableUsbRead;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableWebBrowser = source.PublicUserSetting.FunctionLimit.IsEnableWebBrowser;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableFileUpload = source.PublicUserSetting.FunctionLimit.IsEnableFileUpload;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableFileDownload = source.PublicUserSetting.FunctionLimit.IsEnableFileDownload;
+
+            return dest;
+        }
+
+        /// <summary>
+        /// Converts one domain entry into a new object. The caller loops over the list.
+        /// </summary>
+        public static V711Param.CActiveDirectoryDomainInfo ConvertList(V613Param.CActiveDirectoryDomainInfo source)
+        {
+
+            V711Param.CActiveDirectoryDomainInfo dest = default(V711Param.CActiveDirectoryDomainInfo);
+
+            dest = new V711Param.CActiveDirectoryDomainInfo();
+            dest.Index = source.Index;
+            dest.Entry = source.Entry;
+            dest.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
+
+            return dest;
+
+        }
+
+    }
+}
