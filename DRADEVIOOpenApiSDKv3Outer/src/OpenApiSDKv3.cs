@@ -21,7 +21,7 @@ namespace DRADEVIO.OpenApiSDKv3.Outer
 	/// the output struct from the reply. OpenApiSDKv3_Counter adds the counter calls, and
 	/// OpenApiSDKv3_KM the _KM calls.
 	/// </summary>
-	public class OpenApiSDKv3
+	public partial class OpenApiSDKv3
 	{
 		/// <summary>request sender of the connection; null before Connect</summary>
 		protected AppRequest m_Req;
@@ -35,6 +35,8 @@ namespace DRADEVIO.OpenApiSDKv3.Outer
 		protected string m_FaultRequest;
 		/// <summary>error details of the last fault</summary>
 		protected string m_ErrorDetails;
+		/// <summary>the OpenAPI versions the device listed at Connect</summary>
+		protected cOpenAPIVersionInf m_SupportVersions;
 
 		/// <summary>Prepares the object for a connection (no earlier one is kept).</summary>
 		public void Initialize()
@@ -71,6 +73,7 @@ namespace DRADEVIO.OpenApiSDKv3.Outer
 			}
 			opData.GetDeviceVersionInf.OpenApiVersionInf.SupportVersion = supported.ToArray();
 			opData.GetDeviceVersionInf.OpenApiVersionInf.ArraySize = (short)supported.Count;
+			m_SupportVersions = opData.GetDeviceVersionInf.OpenApiVersionInf;
 			XmlNode ssl = description.SelectSingleNode("//*[local-name()='OpenApiConfiguration']/*[local-name()='Ssl']");
 			XmlNode port = description.SelectSingleNode("//*[local-name()='OpenApiConfiguration']/*[local-name()='PortNo']");
 			opData.ComInf.Ssl = (ssl != null && ssl.InnerText == "true");
@@ -224,6 +227,259 @@ namespace DRADEVIO.OpenApiSDKv3.Outer
 				AppendStruct(request, "AbbrNo", ipData.DeleteNo);
 			}
 			return (Send(request, ref err) == null) ? 0 : 1;
+		}
+
+		/// <summary>
+		/// Reads the groups of address book entries of ipData's send group and range;
+		/// opData.GroupAbbrList (and GroupAbbrParaInf) hold them, an empty list when there are none.
+		/// </summary>
+		public int Get_GroupAbbr(cGetGroupAbbrIPData ipData, ref cGetGroupAbbrOPData opData, ref int err)
+		{
+			XmlElement request = NewRequest("AppReqGetGroupAbbr");
+			XmlElement condition = (XmlElement)request.AppendChild(request.OwnerDocument.CreateElement("GroupAbbrListCondition"));
+			AppendStruct(condition, "ObtainCondition", ipData.Range);
+			AppendStruct(condition, "SendGroup", ipData.SendGroup);
+			opData.GroupAbbrList = ReadList<cGroupAbbrList>(Send(request, ref err), "GroupAbbrList");
+			opData.GroupAbbrParaInf = opData.GroupAbbrList;
+			return (err == (int)sdkErrorStatus.SDK_ERR_OK) ? 1 : 0;
+		}
+
+		/// <summary>Registers ipData.GroupAbbr (under the device lock, when one is held).</summary>
+		public int Regist_GroupAbbr(cRegistGroupAbbrIPData ipData, ref cRegistGroupAbbrOPData opData, ref int err)
+		{
+			XmlElement request = NewLockedRequest("AppReqSetGroupAbbr");
+			AppendStruct(request, "CreateCondition", ipData.CreateCondition);
+			AppendStruct(request, "GroupAbbr", ipData.GroupAbbr);
+			return (Send(request, ref err) == null) ? 0 : 1;
+		}
+
+		/// <summary>Deletes the group numbered ipData.DeleteNo, or all groups (DeleteAll).</summary>
+		public bool Delete_GroupAbbr(cComDeleteFlg ipData, ref int err)
+		{
+			return Delete("AppReqDeleteGroupAbbr", null, "GroupAbbrNo", ipData, ref err);
+		}
+
+		/// <summary>
+		/// Registers ipData.ProgramKey (under the device lock, when one is held), as a new key or
+		/// over the key of its number.
+		/// </summary>
+		public int Regist_ProgramKey(cRegistProgramKeyIPData ipData, ref cRegistProgramKeyOPData opData, ref int err)
+		{
+			XmlElement request = NewLockedRequest("AppReqSetProgramKey");
+			AppendStruct(request, "RequestItem", ipData.KeyType);
+			AppendStruct(request, "CreateCondition", ipData.CreateCondition);
+			AppendStruct(request, "ProgramKey", ipData.ProgramKey);
+			AppendStruct(request, "RegistPassword", ipData.RegistPassword);
+			return (Send(request, ref err) == null) ? 0 : 1;
+		}
+
+		/// <summary>Deletes the program key numbered ipData.DeleteNo, or all keys (DeleteAll), of keyType.</summary>
+		public bool Delete_ProgramKey(eComProgramKeyType keyType, cComDeleteFlg ipData, ref int err)
+		{
+			return Delete("AppReqDeleteProgramKey", keyType, "KeyNo", ipData, ref err);
+		}
+
+		/// <summary>Reads the configuration of the address book and its groups.</summary>
+		public int Get_AbbrConfiguration(ref cGetAbbrConfigurationOPData opData, ref int err)
+		{
+			XmlElement res = Send(NewRequest("AppReqGetAbbrConfiguration"), ref err);
+			if (res == null)
+			{
+				return 0;
+			}
+			opData.AbbrConfiguration = (cAbbrConfiguration)ReadStruct(res, typeof(cAbbrConfiguration));
+			return 1;
+		}
+
+		/// <summary>Reads the configuration of the program keys.</summary>
+		public int Get_ProgramKeyConfiguration(ref cGetProgramKeyConfigurationOPData opData, ref int err)
+		{
+			XmlElement res = Send(NewRequest("AppReqGetProgramKeyConfiguration"), ref err);
+			if (res == null)
+			{
+				return 0;
+			}
+			opData.KeyConfiguration = (cProgramKeyConfiguration)ReadStruct(res, typeof(cProgramKeyConfiguration));
+			return 1;
+		}
+
+		/// <summary>
+		/// Reads the users of ipData's kind and range (as Get_UserAuth_Setting_KM, without a
+		/// backup); opData.UserAuthSettingList (and UserAuthParaInf) hold them.
+		/// </summary>
+		public int Get_UserAuth_Setting(cGetUserAuthSettingIPData ipData, ref cGetUserAuthSettingOPData opData, ref int err)
+		{
+			cGetUserAuthSettingIPData_KM kmData = new cGetUserAuthSettingIPData_KM();
+			cGetUserAuthSettingOPData_KM kmResult = new cGetUserAuthSettingOPData_KM();
+			kmData.UserType = ipData.UserType;
+			kmData.ObtainCondition = ipData.ObtainCondition;
+			kmResult.UserAuthSettingList.AuthSetting = new cUserAuthSetting[0];
+			int result = Call("Get_UserAuth_Setting_KM", kmData, ref kmResult, ref err);
+			opData.UserAuthSettingList = kmResult.UserAuthSettingList;
+			opData.UserAuthParaInf = kmResult.UserAuthSettingList;
+			return result;
+		}
+
+		/// <summary>
+		/// Writes the user ipData.UserAuthSetting (a new one numbered by the device with
+		/// CreateCondition.Auto); opData.AuthNo is its number.
+		/// </summary>
+		public int Set_UserAuth_Setting(cSetUserAuthSettingIPData ipData, ref cSetUserAuthSettingOPData opData, ref int err)
+		{
+			XmlElement request = NewLockedRequest("AppReqSetUserAuthSetting");
+			AppendStruct(request, "CreateCondition", ipData.CreateCondition);
+			AppendStruct(request, "AuthUserSetting", ipData.UserAuthSetting);
+			XmlElement res = Send(request, ref err);
+			if (res == null)
+			{
+				return 0;
+			}
+			opData = (cSetUserAuthSettingOPData)ReadStruct(res, typeof(cSetUserAuthSettingOPData));
+			return 1;
+		}
+
+		/// <summary>Deletes the user numbered ipData.DeleteNo, or all users (DeleteAll).</summary>
+		public bool Delete_UserAuth(cComDeleteFlg ipData, ref int err)
+		{
+			return Delete("AppReqDeleteUserAuthSetting", null, "AuthNo", ipData, ref err);
+		}
+
+		/// <summary>
+		/// Writes the track ipData.TrackSetting (a new one numbered by the device with
+		/// CreateCondition.Auto); opData.TrackNo is its number.
+		/// </summary>
+		public int Set_Track_Setting(cSetTrackSettingIPData ipData, ref cSetTrackSettingOPData opData, ref int err)
+		{
+			XmlElement request = NewLockedRequest("AppReqSetTrackSetting");
+			AppendStruct(request, "CreateCondition", ipData.CreateCondition);
+			AppendStruct(request, "Track", ipData.TrackSetting);
+			XmlElement res = Send(request, ref err);
+			if (res == null)
+			{
+				return 0;
+			}
+			XmlNode trackId = res.SelectSingleNode("*[local-name()='TrackID']");
+			opData.TrackNo = (trackId == null) ? (short)0 : short.Parse(trackId.InnerText);
+			return 1;
+		}
+
+		/// <summary>Deletes the track numbered ipData.DeleteNo, or all tracks (DeleteAll).</summary>
+		public bool Delete_Track(cComDeleteFlg ipData, ref int err)
+		{
+			return Delete("AppReqDeleteTrackSetting", null, "TrackID", ipData, ref err);
+		}
+
+		/// <summary>Reads what the device's authentication takes.</summary>
+		public int Get_AuthCapability(ref cGetAuthCapabilityOPData opData, ref int err)
+		{
+			XmlElement res = Send(NewRequest("AppReqGetAuthCapability"), ref err);
+			if (res == null)
+			{
+				return 0;
+			}
+			opData.AuthCapability = (cAuthCapability)ReadStruct(res, typeof(cAuthCapability));
+			return 1;
+		}
+
+		// A delete of one entry (keyName = ipData.DeleteNo) or of all (AllItem), under the lock when one is held.
+		private bool Delete(string message, object requestItem, string keyName, cComDeleteFlg ipData, ref int err)
+		{
+			XmlElement request = NewLockedRequest(message);
+			AppendStruct(request, "RequestItem", requestItem);
+			if (ipData.DeleteAll)
+			{
+				AppendStruct(request, "AllItem", true);
+			}
+			else
+			{
+				AppendStruct(request, keyName, ipData.DeleteNo);
+			}
+			return Send(request, ref err) != null;
+		}
+
+		/// <summary>
+		/// The list element name of the reply res as a list struct (an empty list where the reply
+		/// has none, or where res is null).
+		/// </summary>
+		protected static T ReadList<T>(XmlElement res, string name)
+		{
+			XmlNode list = (res == null) ? null : res.SelectSingleNode("*[local-name()='" + name + "']");
+			object value = ReadStruct(list, typeof(T));
+			foreach (FieldInfo field in typeof(T).GetFields())
+			{
+				if (field.FieldType.IsArray && field.GetValue(value) == null)
+				{
+					field.SetValue(value, Array.CreateInstance(field.FieldType.GetElementType(), 0));
+				}
+			}
+			return (T)value;
+		}
+
+		/// <summary>
+		/// A struct of type read from the children of parent, the reverse of AppendStruct: each
+		/// public field from the child of its name (an array field from all such children, with
+		/// ArraySize their count); a field without its child keeps its default.
+		/// </summary>
+		protected static object ReadStruct(XmlNode parent, Type type)
+		{
+			object value = Activator.CreateInstance(type);
+			if (parent == null)
+			{
+				return value;
+			}
+			foreach (FieldInfo field in type.GetFields())
+			{
+				XmlNodeList children = parent.SelectNodes("*[local-name()='" + field.Name + "']");
+				if (field.FieldType.IsArray)
+				{
+					Type itemType = field.FieldType.GetElementType();
+					Array list = Array.CreateInstance(itemType, children.Count);
+					for (int i = 0; i < children.Count; i++)
+					{
+						list.SetValue(ReadValue(children[i], itemType), i);
+					}
+					field.SetValue(value, list);
+					FieldInfo size = type.GetField("ArraySize");
+					if (size != null)
+					{
+						size.SetValue(value, Convert.ChangeType(children.Count, size.FieldType));
+					}
+				}
+				else if (children.Count > 0 && field.Name != "ArraySize")
+				{
+					field.SetValue(value, ReadValue(children[0], field.FieldType));
+				}
+			}
+			return value;
+		}
+
+		// The value of type an element holds: its text for a scalar or an enum (by wire name), else a struct.
+		private static object ReadValue(XmlNode node, Type type)
+		{
+			if (type == typeof(string))
+			{
+				return node.InnerText;
+			}
+			if (type == typeof(bool))
+			{
+				return node.InnerText == "true";
+			}
+			if (type.IsEnum)
+			{
+				foreach (FieldInfo member in type.GetFields(BindingFlags.Public | BindingFlags.Static))
+				{
+					if (WireText(member.GetValue(null)) == node.InnerText || member.Name == node.InnerText)
+					{
+						return member.GetValue(null);
+					}
+				}
+				return Activator.CreateInstance(type);
+			}
+			if (type.IsPrimitive || type == typeof(decimal))
+			{
+				return Convert.ChangeType(node.InnerText, type, CultureInfo.InvariantCulture);
+			}
+			return ReadStruct(node, type);
 		}
 
 		/// <summary>

@@ -43,5 +43,18 @@ namespace DRADEVIO.OpenApiSDKv3.Outer
 			opData.TrackParaInf = opData.TrackSettingList;
 			return result;
 		}
+
+		/// <summary>
+		/// Reads the program keys (or, with GetKeyType SendTemporary, the kept send settings) of
+		/// ipData's group and range; opData.KeyList (and KeyParaInf) hold them, an empty list when
+		/// there are none.
+		/// </summary>
+		public int Get_ProgramKey_KM(cGetProgramKeyIPData_KM ipData, ref cGetProgramKeyOPData_KM opData, ref int err)
+		{
+			opData.KeyList.ProgramKey = new cProgramKey[0];
+			int result = Call("Get_ProgramKey_KM_" + WireText(ipData.GetKeyType), ipData, ref opData, ref err);
+			opData.KeyParaInf = opData.KeyList;
+			return result;
+		}
 	}
 }

@@ -2,12 +2,16 @@
 ' where no printer can be had. Not a device's firmware: it keeps what it is sent and answers from it.
 '
 ' The first state comes from a data file (device.xml beside the program). /Device/Items holds one
-' element per message family (AppReqGet<F>, AppReqSet<F>, AppReqDelete<F>):
+' element per message family (AppReqGet<F>, AppReqSet<F> or AppReqCreate<F>, AppReqDelete<F>,
+' AppReqClear<F>; a Get of a list's Wrap name, AppReqGetUserBoxList, reads that list):
 '   - a setting family holds <Item Name="<RequestItem>"> elements: a Set stores its payload under
 '     the RequestItem it names ("" without one), a Get returns what is stored for each RequestItem;
 '   - a list family (attributes List = the entry's element, Key = its key element) holds entries:
-'     a Set adds or replaces entries by key, a Get returns them filtered by its *ListCondition and
-'     paged by OffsetRange Start (1-based) and Length, a Delete removes one by key or all (AllItem);
+'     a Set adds or replaces entries by key (with CreateCondition/Auto it numbers them itself and
+'     answers the numbers), a Get returns them filtered by its *ListCondition and
+'     paged by OffsetRange Start (1-based) and Length (a condition field "All" selects every kind),
+'     a Delete removes one by key or all (AllItem), a Clear sets the Count elements of one or all
+'     to 0; a message whose family has no element of its own uses the family whose List it names;
 '     with a Wrap attribute a Get returns them inside that element (OpenAPI 1.0's AbbrList).
 '     a Set of <F>List (AppReqSetAbbrList) adds the entries of its list element to family <F>;
 ' A Set that carries a file stores the file with its payload; a Get of the same family whose
@@ -141,15 +145,17 @@ Public Class DeviceState
                 Case "AppReqSetPackageData"
                     SetPackageData(message, attachment, reply)
                 Case Else
-                    Dim m As Match = Regex.Match(name, "^AppReq(Get|Set|Delete)(.+)$")
+                    Dim m As Match = Regex.Match(name, "^AppReq(Get|Set|Create|Delete|Clear)(.+)$")
                     If Not m.Success Then
                         Return Fault(NotSupported, name & " is not supported.")
                     End If
                     Select Case m.Groups(1).Value
                         Case "Get"
                             Return GetData(m.Groups(2).Value, message)
-                        Case "Set"
+                        Case "Set", "Create"
                             Return SetData(m.Groups(2).Value, message, attachment)
+                        Case "Clear"
+                            Return ClearData(m.Groups(2).Value, message)
                         Case Else
                             Return DeleteData(m.Groups(2).Value, message)
                     End Select
@@ -173,6 +179,9 @@ Public Class DeviceState
         Next
 
         Dim group As XmlElement = m_Items.Item(family)
+        If group Is Nothing Then
+            group = CType(m_Items.SelectSingleNode("*[@Wrap='" & family & "']"), XmlElement)
+        End If
         If group Is Nothing Then
             Return Fault(NotSupported, family & " is not kept by this device.")
         End If
@@ -240,21 +249,36 @@ Public Class DeviceState
             Next
         End If
         If group Is Nothing Then
+            group = CType(m_Items.SelectSingleNode("*[@List='" & family & "']"), XmlElement)
+        End If
+        If group Is Nothing Then
             Return Fault(NotSupported, family & " is not kept by this device.")
         End If
         If group.HasAttribute("List") Then
             Dim keyName As String = group.GetAttribute("Key")
+            Dim reply As New DeviceReply
             For Each entry As XmlElement In payload
                 If entry.LocalName <> group.GetAttribute("List") Then Continue For
-                Dim existing As XmlNode = FindEntry(group, keyName, TextOf(entry, keyName))
                 Dim copy As XmlNode = m_Data.ImportNode(entry, True)
+                If TextOf(message, "CreateCondition/Auto") = "true" Then
+                    ' The device numbers the new entry: one above the highest number it keeps.
+                    Dim number As Integer = 0
+                    For Each kept As XmlNode In group.SelectNodes(group.GetAttribute("List"))
+                        number = Math.Max(number, CInt(Val(TextOf(kept, keyName))))
+                    Next
+                    Dim key As XmlNode = copy.SelectSingleNode(keyName)
+                    If key Is Nothing Then key = copy.AppendChild(m_Data.CreateElement(keyName))
+                    key.InnerText = (number + 1).ToString()
+                    reply.Content.Add(MakeElement(keyName, key.InnerText))
+                End If
+                Dim existing As XmlNode = FindEntry(group, keyName, TextOf(copy, keyName))
                 If existing Is Nothing Then
                     group.AppendChild(copy)
                 Else
                     group.ReplaceChild(copy, existing)
                 End If
             Next
-            Return New DeviceReply
+            Return reply
         End If
 
         Dim itemName As String = TextOf(message, "RequestItem")
@@ -296,6 +320,35 @@ Public Class DeviceState
             Return Fault(NotFound, family & " " & TextOf(message, keyName) & " does not exist.")
         End If
         group.RemoveChild(existing)
+        Return New DeviceReply
+    End Function
+
+    Private Function ClearData(ByVal family As String, ByVal message As XmlElement) As DeviceReply
+        Dim group As XmlElement = m_Items.Item(family)
+        If group Is Nothing Then
+            group = CType(m_Items.SelectSingleNode("*[@List='" & family & "']"), XmlElement)
+        End If
+        If group Is Nothing OrElse Not group.HasAttribute("List") Then
+            Return Fault(NotSupported, family & " is not kept by this device.")
+        End If
+        Dim entries As New List(Of XmlNode)
+        If TextOf(message, "AllItem") = "true" Then
+            For Each entry As XmlNode In group.SelectNodes(group.GetAttribute("List"))
+                entries.Add(entry)
+            Next
+        Else
+            Dim keyName As String = group.GetAttribute("Key")
+            Dim existing As XmlNode = FindEntry(group, keyName, TextOf(message, keyName))
+            If existing Is Nothing Then
+                Return Fault(NotFound, family & " " & TextOf(message, keyName) & " does not exist.")
+            End If
+            entries.Add(existing)
+        End If
+        For Each entry As XmlNode In entries
+            For Each count As XmlNode In entry.SelectNodes(".//Count")
+                count.InnerText = "0"
+            Next
+        Next
         Return New DeviceReply
     End Function
 
@@ -356,6 +409,8 @@ Public Class DeviceState
     Private Shared Function MatchesCondition(ByVal entry As XmlNode, ByVal condition As XmlNode) As Boolean
         For Each field As XmlNode In condition.ChildNodes
             If field.NodeType <> XmlNodeType.Element OrElse Array.IndexOf(ConditionControls, field.LocalName) >= 0 Then Continue For
+            ' A kind of "All" holds every entry.
+            If field.InnerText = "All" Then Continue For
             Dim value As XmlNode = entry.SelectSingleNode(field.LocalName)
             If value IsNot Nothing AndAlso value.InnerText <> field.InnerText Then Return False
         Next

@@ -48,7 +48,7 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		public string Password;
 		public string Folder;
 		public string Address;
-		public string PortNo;
+		public int PortNo;
 		public string Proxy;
 		public string Anonymous;
 		public string Passive;
@@ -67,13 +67,58 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 	public struct cBoxMode
 	{
 		public string Name;
-		public string BoxID;
+		public long BoxID;
 	}
 
 	/// <summary>fax destination</summary>
 	public struct cFaxMode
 	{
 		public string PhoneNumber;
+	}
+
+	/// <summary>the notification of a send</summary>
+	public struct cNotificationMode
+	{
+		public string Notification;
+		public cEmailMode EmailMode;
+	}
+
+	/// <summary>the subject and text of an e-mail</summary>
+	public struct cEmailInfo
+	{
+		public string SubjectNo;
+		public string ContentsNo;
+	}
+
+	/// <summary>SIP fax destination</summary>
+	public struct cSipFaxMode
+	{
+		public string PhoneNumber;
+	}
+
+	/// <summary>IP address fax destination</summary>
+	public struct cIPAddressFaxMode
+	{
+		public string Host;
+		public string PortNo;
+	}
+
+	/// <summary>WebDAV destination</summary>
+	public struct cWebDavMode
+	{
+		public string User;
+		public string Password;
+		public string Folder;
+		public string Address;
+		public string PortNo;
+		public string Proxy;
+		public string Ssl;
+	}
+
+	/// <summary>Internet fax destination</summary>
+	public struct cIfaxAddress
+	{
+		public string To;
 	}
 
 	/// <summary>where an address book entry sends to</summary>
@@ -85,11 +130,22 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		public cSmbMode SmbMode;
 		public cBoxMode BoxMode;
 		public cFaxMode FaxMode;
+		public cSipFaxMode SipFaxMode;
+		public cIPAddressFaxMode IPAddressFaxMode;
+		public cWebDavMode WebDavMode;
+		public cIfaxAddress IfaxMode;
+		public int AbbrNo;
+		public int GroupAbbrNo;
+		public string SmimeData;
 	}
 
 	/// <summary>send settings of an address book entry</summary>
 	public struct cSendConfiguration
 	{
+		public string SendGroup;
+		public eTargetAddressType TargetAddressType;
+		public cNotificationMode NotificationMode;
+		public cEmailInfo EmailInfo;
 		public cAddressInfo AddressInfo;
 	}
 
@@ -142,5 +198,82 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 	{
 		public bool DeleteAll;
 		public short DeleteNo;
+	}
+
+	/// <summary>what a group of address book entries sends (SendGroup)</summary>
+	public enum eAbbrSendGroup
+	{
+		Scan,
+		Fax
+	}
+
+	/// <summary>the numbers of the address book entries of a group</summary>
+	public struct cAbbrNoList
+	{
+		public short ArraySize;
+		public short[] AbbrNo;
+	}
+
+	/// <summary>a group of address book entries</summary>
+	public struct cGroupAbbr
+	{
+		public short GroupAbbrNo;
+		public string Name;
+		public eAbbrSendGroup SendGroup;
+		public cAbbrNoList AbbrNoList;
+	}
+
+	/// <summary>list of cGroupAbbr</summary>
+	public struct cGroupAbbrList
+	{
+		public short ArraySize;
+		public cGroupAbbr[] GroupAbbr;
+	}
+
+	/// <summary>Get_GroupAbbr input</summary>
+	public struct cGetGroupAbbrIPData
+	{
+		public cObtainRange Range;
+		public eComSendGroup SendGroup;
+	}
+
+	/// <summary>Get_GroupAbbr output: the groups read (GroupAbbrList, and the same in GroupAbbrParaInf)</summary>
+	public struct cGetGroupAbbrOPData
+	{
+		public cGroupAbbrList GroupAbbrList;
+		public cGroupAbbrList GroupAbbrParaInf;
+	}
+
+	/// <summary>Regist_GroupAbbr input</summary>
+	public struct cRegistGroupAbbrIPData
+	{
+		public cCreateCondition CreateCondition;
+		public cGroupAbbr GroupAbbr;
+	}
+
+	/// <summary>Regist_GroupAbbr output</summary>
+	public struct cRegistGroupAbbrOPData
+	{
+	}
+
+	/// <summary>whether the device has a list, how many entries it takes and whether users may edit it</summary>
+	public struct cListConfiguration
+	{
+		public string Support;
+		public string MaxValue;
+		public string UserEdit;
+	}
+
+	/// <summary>the configuration of the address book and its groups</summary>
+	public struct cAbbrConfiguration
+	{
+		public cListConfiguration Abbr;
+		public cListConfiguration GroupAbbr;
+	}
+
+	/// <summary>Get_AbbrConfiguration output</summary>
+	public struct cGetAbbrConfigurationOPData
+	{
+		public cAbbrConfiguration AbbrConfiguration;
 	}
 }

@@ -13,19 +13,29 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 	public enum eComUserType
 	{
 		[XmlEnum("Admin")]
-		ADMIN_USER
+		ADMIN_USER,
+		/// <summary>a user of the device's authentication</summary>
+		[XmlEnum("User")]
+		User,
+		eComUserType_ComUser = User,
+		/// <summary>the public user</summary>
+		[XmlEnum("Public")]
+		Public
 	}
 
 	/// <summary>whether the device's common GUI is used</summary>
 	public enum eComGUIUsing
 	{
-		NO_USING
+		NO_USING,
+		NoComGui = NO_USING,
+		False = NO_USING
 	}
 
 	/// <summary>language of the common GUI</summary>
 	public enum eComGUILanguage
 	{
-		NOT_SELECT
+		NOT_SELECT,
+		DEFAULT = NOT_SELECT
 	}
 
 	/// <summary>an OpenAPI protocol version</summary>
@@ -155,5 +165,14 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 	{
 		public string FaultRequest;
 		public string ErrorDetails;
+	}
+
+	/// <summary>the err of a call by name (the values of sdkErrorStatus)</summary>
+	public enum eComErrorCode
+	{
+		SDK_ERR_OK = 1,
+		SDK_ERR_OPENAPI = 2,
+		SDK_ERR_COMMUNICATION = 3,
+		SDK_ERR_NOT_CONNECTED = 4
 	}
 }

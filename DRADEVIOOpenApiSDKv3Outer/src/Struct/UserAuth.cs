@@ -10,6 +10,8 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		[XmlEnum("OffsetList")]
 		OFFSET,
 		LIMITTEDNO = OFFSET,
+		SPECIFIED_BY_INDEX = OFFSET,
+		Range = OFFSET,
 		ALL_ITEM = OFFSET,
 		/// <summary>IndexRange: the entries numbered Start to End</summary>
 		[XmlEnum("IndexList")]
@@ -23,6 +25,7 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		GENERALUSER,
 		[XmlEnum("Public")]
 		PUBLICUSER,
+		AUTH_SETTING_PUBLIC_USER = PUBLICUSER,
 		[XmlEnum("All")]
 		AUTH_SETTING_ALL,
 		ALL = AUTH_SETTING_ALL
@@ -35,6 +38,7 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		[XmlEnum("Private")]
 		enUser,
 		COM_AUTH_USER = enUser,
+		TrackNo = enUser,
 		USERNAME = enUser
 	}
 
@@ -114,7 +118,8 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		public cBwPrint BwPrint;
 		public cColorPrint ColorPrint;
 		public cUserColorSend ColorSend;
-		public string TargetTrackType;
+		public eTargetTrackType TargetTrackType;
+		public bool OverWritePassword;
 	}
 
 	/// <summary>list of cUserAuthSetting</summary>
@@ -148,6 +153,7 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		public string TrackName;
 		public string TrackInfo;
 		public string TrackPassword;
+		public bool EnableTrackPassword;
 		public cTotalPrint TotalPrint;
 		public cUserBoxLimit BoxNumberLimit;
 		public cBwPrint BwPrint;
@@ -167,5 +173,81 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 	{
 		public cTrackSettingList TrackSettingList;
 		public cTrackSettingList TrackParaInf;
+	}
+
+	/// <summary>how a user names its track (TargetTrackType): by TrackID or by TrackName</summary>
+	public enum eTargetTrackType
+	{
+		TrackNo,
+		TrackName,
+		TrackID = TrackNo,
+		TRACK_ID = TrackNo,
+		SpecifiedByNoTrackName = TrackNo,
+		KEY_NAME = TrackName,
+		SpecifiedByTrackName = TrackName
+	}
+
+	/// <summary>Get_UserAuth_Setting input</summary>
+	public struct cGetUserAuthSettingIPData
+	{
+		public eAuthSettingUserType UserType;
+		public cObtainRange ObtainCondition;
+	}
+
+	/// <summary>Get_UserAuth_Setting output: the users read (UserAuthSettingList, and the same in UserAuthParaInf)</summary>
+	public struct cGetUserAuthSettingOPData
+	{
+		public cUserAuthSettingList UserAuthSettingList;
+		public cUserAuthSettingList UserAuthParaInf;
+	}
+
+	/// <summary>Set_UserAuth_Setting input: with CreateCondition.Auto the device numbers a new user</summary>
+	public struct cSetUserAuthSettingIPData
+	{
+		public cCreateCondition CreateCondition;
+		public cUserAuthSetting UserAuthSetting;
+	}
+
+	/// <summary>Set_UserAuth_Setting output: the number of the user written</summary>
+	public struct cSetUserAuthSettingOPData
+	{
+		public short AuthNo;
+	}
+
+	/// <summary>err of Set_UserAuth_Setting</summary>
+	public enum eSetUserAuthSettingError
+	{
+		NON = 1
+	}
+
+	/// <summary>Set_Track_Setting input: with CreateCondition.Auto the device numbers a new track</summary>
+	public struct cSetTrackSettingIPData
+	{
+		public cCreateCondition CreateCondition;
+		public cTrackSetting TrackSetting;
+	}
+
+	/// <summary>Set_Track_Setting output: the number of the track written</summary>
+	public struct cSetTrackSettingOPData
+	{
+		public short TrackNo;
+	}
+
+	/// <summary>err of Set_Track_Setting</summary>
+	public enum eSetTrackSettingError
+	{
+		NON = 1
+	}
+
+	/// <summary>how many users the device's authentication takes</summary>
+	public struct cAuthCapability
+	{
+		public string MaxEntry;
+	}
+
+	/// <summary>Get_AuthCapability output</summary>
+	public struct cGetAuthCapabilityOPData
+	{
+		public cAuthCapability AuthCapability;
 	}
 }
