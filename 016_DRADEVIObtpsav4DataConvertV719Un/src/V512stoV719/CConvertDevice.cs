@@ -1,7 +1,6 @@
 using System;
 using System.Text;
 
-using DRADEVIO.bt.psa.v4.DataConvertV719.Common;
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V512stoV719

@@ -1,9 +1,7 @@
 using System;
 using V66S = DRADEVIO.bt.psa.v4.DataObjectV66s;
 using V719 = DRADEVIO.bt.psa.v4.DataObjectV719;
-using V719Type = DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.Parameter.TypeCabinet;
 using DRADEVIO.bt.psa.v4.DataObjectV719.Device;
-using DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.Parameter;
 using DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common;
 using DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.Parameter;
 using DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth;

@@ -47,7 +47,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV20
             v3.DataObjectV30.Device.CDeviceData tempV30data = V719toV30.CConvertDevice.DataDataToV30(source, oAppOption);
             // The steps run V30 to V23, then V23 to V20. The outer method is named DataDataToV23
             // but belongs to the V23toV20 namespace, so its result is the V20 type.
-            return V23toV20.CConvertDevice.DataDataToV23(V30toV23.CConvertDevice.DataDataToV23(tempV30data));
+            return V23toV20.CConvertDevice.DataDataToV23(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.CConvertDevice.DataDataToV23(tempV30data));
         }
         #endregion
     }

@@ -4,14 +4,10 @@ using System.Text;
 using DRADEVIO.bt.psa.v3.DataObjectV31;
 using DRADEVIO.bt.psa.v3.DataObjectV31.Device;
 using DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth;
-using DRADEVIO.bt.psa.v3.DataObjectV31.Device.DataLife;
-using DRADEVIO.bt.psa.v3.DataObjectV31.Device.AddressDpwd;
 
 using DRADEVIO.bt.psa.v4.DataObjectV719;
 using DRADEVIO.bt.psa.v4.DataObjectV719.Device;
 using DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth;
-using DRADEVIO.bt.psa.v4.DataObjectV719.Device.DataLife;
-using DRADEVIO.bt.psa.v4.DataObjectV719.Device.AddressDpwd;
 
 // 2012/03/08 DRANENEX ADD
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;

@@ -1,8 +1,6 @@
 using System;
 using System.Text;
 
-using KmCommon;
-using KmBizLogic;
 
 
 using DRADEVIO.bt.psa.v4.DataObjectV66;

@@ -3,9 +3,6 @@ using System.Text;
 using DRADEVIO.bt.psa.v4.DataObjectV74;
 using DRADEVIO.bt.psa.v4.DataObjectV79;
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;
-using DRADEVIO.bt.psa.v4.DataObjectV74.UserAuth;
-using DRADEVIO.bt.psa.v4.DataObjectV74.UserAuth.Parameter;
-using DRADEVIO.bt.psa.v4.DataObjectV79.UserAuth;
 
 using DRADEVIO.bt.psa.v4.DataObjectV719;
 using DRADEVIO.bt.psa.v4.DataObjectV66s;
@@ -24,16 +21,11 @@ using DRADEVIO.bt.psa.v4.DataObjectV77;
 
 using DRADEVIO.bt.psa.v4.DataConvertV40;
 using DRADEVIO.bt.psa.v4.DataConvertV401;
-using DRADEVIO.bt.psa.v4.DataConvertV23;
-using DRADEVIO.bt.psa.v4.DataConvertV30;
 using DRADEVIO.bt.psa.v4.DataConvertV34;
 using DRADEVIO.bt.psa.v4.DataConvertV41;
-using DRADEVIO.bt.psa.v4.DataConvertV32;
-using DRADEVIO.bt.psa.v4.DataConvertV31;
 
 using TM = DRADEVIO.bt.psa.v4.DataObjectV66s;
 using T = DRADEVIO.bt.psa.v4.DataObjectV66;
-using DRADEVIO.bt.psa.v4.DataObjectV66s.UserAuth;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V74toV719
 {

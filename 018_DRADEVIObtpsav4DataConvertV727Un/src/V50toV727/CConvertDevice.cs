@@ -5,7 +5,6 @@ using DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V50toV727.Address;
 
 using DataObjectV72 = DRADEVIO.bt.psa.v4.DataObjectV727;
 using DataObjectV50 = DRADEVIO.bt.psa.v4.DataObjectV50;
-using DataObjectV23 = DRADEVIO.bt.psa.v4.DataObjectV23;
 using DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V50toV727

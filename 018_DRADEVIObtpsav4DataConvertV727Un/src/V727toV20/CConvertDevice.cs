@@ -43,7 +43,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20
             // oAppOption is used only by the V727→V30 hop; the later hops do not take it. The
             // V23→V20 call is named DataDataToV23 even though it produces the V20 type.
             return DataConvertV23.UnityToUnity.V23toV20.CConvertDevice.DataDataToV23(
-                DataConvertV727.UnityToUnity.V30toV23.CConvertDevice.DataDataToV23(
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.CConvertDevice.DataDataToV23(
                     DataConvertV727.UnityToUnity.V727toV30.CConvertDevice.DataDataToV30(source, oAppOption)));
         }
     }

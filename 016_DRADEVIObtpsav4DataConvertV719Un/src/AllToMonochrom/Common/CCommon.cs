@@ -11,22 +11,16 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.AllToMonochrom.Common
         {
             switch (objEditFlag)
             {
-                case EEditFlag.Unknown:
-                    return EEditFlag.Unknown;
-                case EEditFlag.None:
-                    return EEditFlag.None;
-                case EEditFlag.New:
-                    return EEditFlag.New;
-                case EEditFlag.Update:
-                    return EEditFlag.Update;
-                case EEditFlag.Delete:
-                    return EEditFlag.Delete;
-                case EEditFlag.Orginal:
-                    return EEditFlag.Orginal;
-                case EEditFlag.Source:
-                    return EEditFlag.Source;
+                case EEditFlag.Registered:
+                    return EEditFlag.Registered;
+                case EEditFlag.Appended:
+                    return EEditFlag.Appended;
+                case EEditFlag.Modified:
+                    return EEditFlag.Modified;
+                case EEditFlag.Deleted:
+                    return EEditFlag.Deleted;
                 default:
-                    return EEditFlag.Target;
+                    return EEditFlag.Registered;
             }
         }
 

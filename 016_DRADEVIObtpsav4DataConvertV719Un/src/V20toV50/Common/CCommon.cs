@@ -7,7 +7,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V20toV50.Common
         /// </summary>
         public static DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag GetEditFlag(DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag objEditFlag)
         {
-            return DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update;
+            return DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified;
         }
     }
 }

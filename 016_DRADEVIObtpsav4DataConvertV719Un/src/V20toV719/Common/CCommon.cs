@@ -17,7 +17,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V20toV719.Common
         /// </summary>
         public static CEnumDefine.EEditFlag GetEditFlag(DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag objEditFlag)
         {
-            return CEnumDefine.EEditFlag.IsModify;
+            return CEnumDefine.EEditFlag.Modified;
         }
     }
 }

@@ -3,10 +3,10 @@ using V23 = DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V20toV23.UserAuth;
 using V23Data = DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth;
 using V30 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth;
 using V30Data = DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth;
-using V30toV719 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV719.UserAuth;
 using V719 = DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth;
 namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V20toV719.UserAuth
 {
+    using V30toV719 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV719.UserAuth;
     //====================================================================
     //クラス機能 ：スクリプト化ツール 用の変換クラス
     //作成者     ：--------

@@ -3,11 +3,11 @@ using V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device.Address;
 using V30 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V23toV30.Address;
 using V30Data = DRADEVIO.bt.psa.v3.DataObjectV30.Device.Address;
 
-using V30toV719 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV719.Address;
 using V719 =  DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V23toV719.Address
 {
+    using V30toV719 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV719.Address;
     //====================================================================
     //クラス機能 ：スクリプト化ツール 用の変換クラス
     //作成者     ：--------

@@ -2,11 +2,11 @@ using V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent;
 using V30 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V23toV30.Admin;
 using V30Data = DRADEVIO.bt.psa.v3.DataObjectV30.Device.AdminSetting.Permanent;
 
-using V30toV719 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV719.Admin;
 using V719 = DRADEVIO.bt.psa.v4.DataObjectV719.Device.AdminSetting.Permanent;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V23toV719.Admin
 {
+    using V30toV719 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV719.Admin;
     /// <summary>
     /// スクリプト化ツール 用の変換クラス
     /// </summary>

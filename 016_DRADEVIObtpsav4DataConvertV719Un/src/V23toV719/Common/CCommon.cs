@@ -34,24 +34,18 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V23toV719.Common
             // keep matching members for this to stay one-to-one.
             switch (objEditFlag)
             {
-                case V23.CEnumDefine.EEditFlag.None:
-                    return CEnumDefine.EEditFlag.None;
-                case V23.CEnumDefine.EEditFlag.Regist:
-                    return CEnumDefine.EEditFlag.Regist;
-                case V23.CEnumDefine.EEditFlag.Edit:
-                    return CEnumDefine.EEditFlag.Edit;
-                case V23.CEnumDefine.EEditFlag.Delete:
-                    return CEnumDefine.EEditFlag.Delete;
-                case V23.CEnumDefine.EEditFlag.SelectDelete:
-                    return CEnumDefine.EEditFlag.SelectDelete;
-                case V23.CEnumDefine.EEditFlag.DestGroupSelectDelete:
-                    return CEnumDefine.EEditFlag.DestGroupSelectDelete;
-                case V23.CEnumDefine.EEditFlag.DestmemberSelectDelete:
-                    return CEnumDefine.EEditFlag.DestmemberSelectDelete;
+                case V23.CEnumDefine.EEditFlag.Registered:
+                    return CEnumDefine.EEditFlag.Registered;
+                case V23.CEnumDefine.EEditFlag.Appended:
+                    return CEnumDefine.EEditFlag.Appended;
+                case V23.CEnumDefine.EEditFlag.Modified:
+                    return CEnumDefine.EEditFlag.Modified;
+                case V23.CEnumDefine.EEditFlag.Deleted:
+                    return CEnumDefine.EEditFlag.Deleted;
                 // Any value not listed, such as a number cast into the enum, is treated as Delete
                 // rather than raising an error.
                 default:
-                    return CEnumDefine.EEditFlag.Delete;
+                    return CEnumDefine.EEditFlag.Deleted;
             }
         }
         #endregion

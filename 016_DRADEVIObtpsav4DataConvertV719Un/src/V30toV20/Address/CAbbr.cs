@@ -15,7 +15,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV20.Address
 	public static DataObjectV2.Device.Address.CAbbrCollection CreateCollection( DataObjectV3.Device.Address.CAbbrCollection sourceList )
 	  {
 	  DataObjectV23.Device.Address.CAbbrCollection Temp23List = null;
-	  Temp23List = ConvertV4.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection( sourceList );
+	  Temp23List = global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection( sourceList );
 
 	  return ConvertV2.UnityToUnity.V23toV20.Address.CAbbr.CreateCollection( Temp23List );
 	  }
@@ -25,7 +25,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV20.Address
 	  DataObjectV23.Device.Address.CAbbrCollection Temp23List = null;
 	  // The entire source list is converted to V2.3 first, and intStartIndex then refers to
 	  // positions in that converted list.
-	  Temp23List = ConvertV4.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection( sourceList );
+	  Temp23List = global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection( sourceList );
 
 	  return ConvertV2.UnityToUnity.V23toV20.Address.CAbbr.MoveCollection( Temp23List, ref destList, intStartIndex );
 	  }
@@ -34,7 +34,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV20.Address
 	  {
 	  DataObjectV23.Device.Address.CAbbr Temp23 = null;
 	  // Temp23 is null on entry, so the first-hop converter must create the V2.3 abbreviation.
-	  Temp23 = ConvertV4.UnityToUnity.V30toV23.Address.CAbbr.ConvertItem( source, ref Temp23 );
+	  Temp23 = global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.ConvertItem( source, ref Temp23 );
 
 	  return ConvertV2.UnityToUnity.V23toV20.Address.CAbbr.ConvertItem( Temp23, ref dest );
 	  }

@@ -28,7 +28,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV20.Admin
 			DataObjectV23.Device.AdminSetting.Network.CIPFiltering Temp23 = null;
             // The ref argument starts as null, so the intermediate V2.3 filtering object comes
             // from this call's result.
-            Temp23 = ConvertV4.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertItem(source, ref Temp23);
+            Temp23 = global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertItem(source, ref Temp23);
 
 			// V2.0
 			return ConvertV2.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertItem(Temp23, ref dest);
@@ -43,7 +43,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV20.Admin
             DataObjectV23.Device.AdminSetting.Network.Parameter.CFilteringAddressRange Temp23List = null;
             // The address ranges take the same two hops as the single item, so the V2.0 list only
             // sees values that passed the V3.0 to V2.3 step.
-            Temp23List = ConvertV4.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertList(sourceList);
+            Temp23List = global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertList(sourceList);
 
 			// V2.0
 			return ConvertV2.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertList(Temp23List);

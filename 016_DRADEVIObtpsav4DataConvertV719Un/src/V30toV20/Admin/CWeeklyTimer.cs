@@ -15,7 +15,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV20.Admin
 	public static DataObjectV2.Device.AdminSetting.Permanent.CWeeklyTimer ConvertItem( DataObjectV3.Device.AdminSetting.Permanent.CWeeklyTimer source, ref DataObjectV2.Device.AdminSetting.Permanent.CWeeklyTimer dest )
 	  {
 	  DataObjectV23.Device.AdminSetting.Permanent.CWeeklyTimer Temp23 = null;
-	  Temp23 = ConvertV4.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertItem( source, ref Temp23 );
+	  Temp23 = global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertItem( source, ref Temp23 );
 
 	  // Unlike the other V3.0 to V2.0 converters, this one allocates dest when the caller passes
 	  // null, so the second hop always receives an existing V2.0 object to fill.
@@ -34,7 +34,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV20.Admin
 	public static DataObjectV2.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection ConvertList( DataObjectV3.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection sourceList )
 	  {
 	  DataObjectV23.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection Temp23List = null;
-	  Temp23List = ConvertV4.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertList( sourceList );
+	  Temp23List = global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertList( sourceList );
 
 	  return ConvertV2.UnityToUnity.V23toV20.Admin.CWeeklyTimer.ConvertList( Temp23List );
 	  }
@@ -42,7 +42,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV20.Admin
 	public static DataObjectV2.Device.AdminSetting.Permanent.Parameter.CLunchTime ConvertLunchTime( DataObjectV3.Device.AdminSetting.Permanent.Parameter.CLunchTime source, ref DataObjectV2.Device.AdminSetting.Permanent.Parameter.CLunchTime dest )
 	  {
 	  DataObjectV23.Device.AdminSetting.Permanent.Parameter.CLunchTime Temp23 = null;
-	  Temp23 = ConvertV4.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertLunchTime( source, ref Temp23 );
+	  Temp23 = global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertLunchTime( source, ref Temp23 );
 
 	  // A missing lunch time destination is created here so the V2.3 to V2.0 step never receives
 	  // null.
@@ -57,7 +57,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV20.Admin
 	public static DataObjectV2.Device.AdminSetting.Permanent.Parameter.COverTime ConvertOverTime( DataObjectV3.Device.AdminSetting.Permanent.Parameter.COverTime source, ref DataObjectV2.Device.AdminSetting.Permanent.Parameter.COverTime dest )
 	  {
 	  DataObjectV23.Device.AdminSetting.Permanent.Parameter.COverTime Temp23 = null;
-	  Temp23 = ConvertV4.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertOverTime( source, ref Temp23 );
+	  Temp23 = global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertOverTime( source, ref Temp23 );
 
 	  // Same rule as lunch time: the caller may pass a null dest and still gets a filled V2.0
 	  // object back through ref.

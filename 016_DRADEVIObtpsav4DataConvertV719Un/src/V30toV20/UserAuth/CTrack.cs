@@ -19,7 +19,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV20.UserAuth
 	  DataObjectV23.Device.UserAuth.CTrackInfoCollection Temp23List = null;
 	  // Temp23List is only an intermediate copy; the V2.0 result is built from it, never from
 	  // sourceList directly.
-	  Temp23List = ConvertV4.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection( sourceList );
+	  Temp23List = global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection( sourceList );
 
 	  return  ConvertV2.UnityToUnity.V23toV20.UserAuth.CTrack.CreateCollection( Temp23List );
 	  }
@@ -33,7 +33,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV20.UserAuth
 	  DataObjectV23.Device.UserAuth.CTrackInfoCollection Temp23List = null;
 	  // The whole source list is converted to V2.3 before any item is moved, so intStartIndex
 	  // applies to the V2.3 list rather than to sourceList.
-	  Temp23List = ConvertV4.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection( sourceList );
+	  Temp23List = global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection( sourceList );
 
 	  return  ConvertV2.UnityToUnity.V23toV20.UserAuth.CTrack.MoveCollection( Temp23List, ref destList, intStartIndex );
 	  }
@@ -43,7 +43,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV20.UserAuth
 	  DataObjectV23.Device.UserAuth.CTrackInfo Temp23 = null;
 	  // Temp23 is passed as null, so the V3.0 to V2.3 converter must create the intermediate
 	  // object itself.
-	  Temp23 = ConvertV4.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertItem( source, Temp23 );
+	  Temp23 = global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertItem( source, Temp23 );
 	  return ConvertV2.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertItem( Temp23, dest );
 	  }
 	
@@ -52,14 +52,14 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV20.UserAuth
 	  DataObjectV23.Device.UserAuth.Parameter.CTrackSetting Temp23 = null;
 	  // Passed by ref as null so the V3.0 to V2.3 converter can allocate the V2.3 setting and hand
 	  // it back.
-	  Temp23 = ConvertV4.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTrackSetting( source, ref Temp23 );
+	  Temp23 = global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTrackSetting( source, ref Temp23 );
 	  return ConvertV2.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTrackSetting( Temp23, ref dest );
 	  }
 
 	public static DataObjectV2.Device.UserAuth.Parameter.CTypeCounter ConvertTypeCounter( DataObjectV3.Device.UserAuth.Parameter.CTypeCounter source, ref DataObjectV2.Device.UserAuth.Parameter.CTypeCounter dest )
 	  {
 	  DataObjectV23.Device.UserAuth.Parameter.CTypeCounter Temp23 = null;
-	  Temp23 = ConvertV4.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTypeCounter( source, ref Temp23 );
+	  Temp23 = global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTypeCounter( source, ref Temp23 );
 
 	  return ConvertV2.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTypeCounter( Temp23, ref dest );
 	  }
@@ -67,7 +67,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV20.UserAuth
 	public static DataObjectV2.Device.UserAuth.Parameter.CSizeCounter ConvertSizeCounter( DataObjectV3.Device.UserAuth.Parameter.CSizeCounter source, ref DataObjectV2.Device.UserAuth.Parameter.CSizeCounter dest )
 	  {
 	  DataObjectV23.Device.UserAuth.Parameter.CSizeCounter Temp23 = null;
-	  Temp23 = ConvertV4.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertSizeCounter( source, ref Temp23 );
+	  Temp23 = global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertSizeCounter( source, ref Temp23 );
 
 	  return ConvertV2.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertSizeCounter( Temp23, ref dest );
 	  }

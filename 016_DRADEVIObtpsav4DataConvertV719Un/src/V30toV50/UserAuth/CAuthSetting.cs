@@ -428,10 +428,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV50.UserAuth
         /// </summary>
         private static void SetEditFlag(ref CEnumDefine.EEditFlag enmEditFlag)
         {
-            if (enmEditFlag == CEnumDefine.EEditFlag.eDelete)
+            if (enmEditFlag == CEnumDefine.EEditFlag.Deleted)
             {
                 // If Delete, Add processing
-                enmEditFlag = CEnumDefine.EEditFlag.eAdd;
+                enmEditFlag = CEnumDefine.EEditFlag.Appended;
             }
         }
         #endregion

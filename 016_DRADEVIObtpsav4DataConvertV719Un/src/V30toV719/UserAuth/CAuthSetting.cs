@@ -388,13 +388,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV719.UserAuth
 					oAuthenticationServerInfo_work.ServerName = source.ActiveDirectoryDomain;
 					oAuthenticationServerInfo_work.ServerType = "ActiveDirectory";
 					oAuthenticationServerInfo_work.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-					SetEditFlag(ref oAuthenticationServerInfo_work.EditFlag);
+					{ var refEditFlag = oAuthenticationServerInfo_work.EditFlag; SetEditFlag(ref refEditFlag); oAuthenticationServerInfo_work.EditFlag = refEditFlag; }
 					break;
 
 				case "Nds":
 					// The Nds entry has no Index, server name or type set, only IsEntryInfo false.
 					oAuthenticationServerInfo_work.IsEntryInfo = false;
-					SetEditFlag(ref oAuthenticationServerInfo_work.EditFlag);
+					{ var refEditFlag = oAuthenticationServerInfo_work.EditFlag; SetEditFlag(ref refEditFlag); oAuthenticationServerInfo_work.EditFlag = refEditFlag; }
 					break;
 
 				case "Ntlm":
@@ -403,7 +403,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV719.UserAuth
 					oAuthenticationServerInfo_work.ServerType = "Ntlm";
 					oAuthenticationServerInfo_work.ServerName = source.NtlmDomain;
 					oAuthenticationServerInfo_work.NtlmInfo.NtlmDomain = source.NtlmDomain;
-					SetEditFlag(ref oAuthenticationServerInfo_work.EditFlag);
+					{ var refEditFlag = oAuthenticationServerInfo_work.EditFlag; SetEditFlag(ref refEditFlag); oAuthenticationServerInfo_work.EditFlag = refEditFlag; }
 					break;
 			}
 			return oAuthenticationServerInfo;
@@ -428,7 +428,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV719.UserAuth
 				}
 			};
 			// Applied to every built entry so none is written out marked for deletion.
-			SetEditFlag(ref oAuthenticationServerInfo.EditFlag);
+			{ var refEditFlag = oAuthenticationServerInfo.EditFlag; SetEditFlag(ref refEditFlag); oAuthenticationServerInfo.EditFlag = refEditFlag; }
 			return oAuthenticationServerInfo;
 		}
 
@@ -439,9 +439,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV719.UserAuth
 		private static void SetEditFlag(ref DataObjectV719.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
 		{
 			// Only Delete is changed; every other flag value passes through unchanged.
-			if (enmEditFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Delete )
+			if (enmEditFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Deleted )
 			{
-				enmEditFlag = DataObjectV719.Device.Common.CEnumDefine.EEditFlag.NoChange;
+				enmEditFlag = DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered;
 			}
 		}
 	}

@@ -4,12 +4,12 @@ using DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common;
 using DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.Parameter;
 using DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.Parameter;
 using DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common;
-using v3 = DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth;
-using v4 = DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth;
 
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V31toV719.UserAuth
 {
+  using v3 = DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth;
+  using v4 = DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth;
   /// <summary>
   /// Maps a user-authentication settings object from the older format to the newer one, and builds
   /// the newer format's extra server-list and function-limit fields.
@@ -375,7 +375,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V31toV719.UserAuth
           wk.ServerType = "ActiveDirectory";
           wk.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
           // Entries made here start as new unless they already carry a different edit flag.
-          SetEditFlag(ref wk.EditFlag);
+          { var refEditFlag = wk.EditFlag; SetEditFlag(ref refEditFlag); wk.EditFlag = refEditFlag; }
 
           break;
 
@@ -383,7 +383,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V31toV719.UserAuth
           // No index or server type is set for Nds, so the entry only records that no server
           // details are present.
           wk.IsEntryInfo = false;
-          SetEditFlag(ref wk.EditFlag);
+          { var refEditFlag = wk.EditFlag; SetEditFlag(ref refEditFlag); wk.EditFlag = refEditFlag; }
 
           break;
 
@@ -395,7 +395,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V31toV719.UserAuth
           wk.ServerName = source.NtlmDomain;
 
           wk.NtlmInfo.NtlmDomain = source.NtlmDomain;
-          SetEditFlag(ref wk.EditFlag);
+          { var refEditFlag = wk.EditFlag; SetEditFlag(ref refEditFlag); wk.EditFlag = refEditFlag; }
 
           break;
       }
@@ -419,7 +419,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V31toV719.UserAuth
         ServerName = source.ActiveDirectoryDomain,
         ActiveDirectoryInfo = {ActiveDirectoryDomain = source.ActiveDirectoryDomain}
       };
-      SetEditFlag(ref wk.EditFlag);
+      { var refEditFlag = wk.EditFlag; SetEditFlag(ref refEditFlag); wk.EditFlag = refEditFlag; }
 
       return wk;
     }
@@ -431,9 +431,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V31toV719.UserAuth
     /// <param name="enmEditFlag">編集フラグ</param>
     private static void SetEditFlag(ref DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
     {
-      if (enmEditFlag == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.NoChange)
+      if (enmEditFlag == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered)
       {
-        enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.New;
+        enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended;
       }
     }
 

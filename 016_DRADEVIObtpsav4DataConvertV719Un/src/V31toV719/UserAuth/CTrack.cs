@@ -6,12 +6,12 @@ using DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth;
 using DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.Parameter;
 using DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common;
 using DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V31toV719.Common;
-using v3 = DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth;
-using v4 = DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth;
 
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V31toV719.UserAuth
 {
+  using v3 = DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth;
+  using v4 = DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth;
   /// <summary>
   /// Converts tracking accounts, their limits and usage counters, from the older format to the
   /// newer one.
@@ -57,8 +57,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V31toV719.UserAuth
         {
           switch (destList[i].EditFlag)
           {
-            case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Replace:
-            case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.NoChange:
+            case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
+            case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered:
               // The array grows by one element per eligible slot; it stays null when no slot
               // qualifies, which the count check below guards against.
               Array.Resize(ref updateIndexesAry, updateIndexesCnt + 1);
@@ -79,9 +79,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V31toV719.UserAuth
           {
             switch (item.EditFlag)
             {
-              case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.New:
-              case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NoChange:
-              case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete:
+              case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended:
+              case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered:
+              case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted:
                 // ConvertItem reuses the existing target object, so the entry at that index is
                 // updated in place.
                 ConvertItem(item, destList[updateIndexesAry[lngIndex]]);

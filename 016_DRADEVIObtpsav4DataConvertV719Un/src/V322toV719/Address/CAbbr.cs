@@ -58,7 +58,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V322toV719.Address
                     switch (destList[i].EditFlag)
                     {
                         case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Added:
-                        case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.NowEditing:
+                        case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // The array grows by one element for each match, so its length always
                             // equals intIndex.
                             System.Array.Resize(ref arrayInt, (intIndex + 1));
@@ -76,9 +76,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V322toV719.Address
                     {
                         switch (item.EditFlag)
                         {
-                            case CEnumDefine.EEditFlag.Free:
+                            case CEnumDefine.EEditFlag.Registered:
                             case CEnumDefine.EEditFlag.Modified:
-                            case CEnumDefine.EEditFlag.PassThrough:
 
                                 if (IsEnableSendMode(item) == true)
                                 {
@@ -113,11 +112,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V322toV719.Address
             {
                 // Fax_1 and both Internet fax modes are rejected. Every other send mode, including
                 // any added later, is accepted by default.
-                case CEnumDefine.SendModeType.Fax_1:
+                case CEnumDefine.SendModeType.Fax:
                     return false;
 
-                case CEnumDefine.SendModeType.InternetFax_Mail:
-                case CEnumDefine.SendModeType.InternetFax_URI:
+                case CEnumDefine.SendModeType.Ifax:
                     return false;
                 default:
                     return true;

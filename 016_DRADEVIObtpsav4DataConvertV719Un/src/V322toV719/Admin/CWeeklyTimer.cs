@@ -41,10 +41,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V322toV719.Admin
 
             // dest.LunchTime is passed by ref so a null member is created in place. Assigning the
             // return value back to the same field is then redundant but harmless.
-            dest.LunchTime = ConvertLunchTime(source.LunchTime, ref dest.LunchTime);
+            { var refLunchTime = dest.LunchTime; dest.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); dest.LunchTime = refLunchTime; }
             // OverTime is handled like LunchTime: a null member is created in place, and an
             // existing one is overwritten field by field.
-            dest.OverTime = ConvertOverTime(source.OverTime, ref dest.OverTime);
+            { var refOverTime = dest.OverTime; dest.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); dest.OverTime = refOverTime; }
 
             // Only FaxPrint and PcPrint are copied into Permission, which must already exist on
             // dest.

@@ -312,7 +312,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V322toV719.UserAuth
 				cAuthenticationServerInfo2.ServerName = source.ActiveDirectoryDomain;
 				cAuthenticationServerInfo2.ServerType = "ActiveDirectory";
 				cAuthenticationServerInfo2.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-				UserAuth.CAuthSetting.SetEditFlag(ref cAuthenticationServerInfo2.EditFlag);
+				{ var refEditFlag = cAuthenticationServerInfo2.EditFlag; UserAuth.CAuthSetting.SetEditFlag(ref refEditFlag); cAuthenticationServerInfo2.EditFlag = refEditFlag; }
 			}
 			else if (serverType != "Nds")
 			{
@@ -323,13 +323,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V322toV719.UserAuth
 					cAuthenticationServerInfo2.ServerType = "Ntlm";
 					cAuthenticationServerInfo2.ServerName = source.NtlmDomain;
 					cAuthenticationServerInfo2.NtlmInfo.NtlmDomain = source.NtlmDomain;
-					UserAuth.CAuthSetting.SetEditFlag(ref cAuthenticationServerInfo2.EditFlag);
+					{ var refEditFlag = cAuthenticationServerInfo2.EditFlag; UserAuth.CAuthSetting.SetEditFlag(ref refEditFlag); cAuthenticationServerInfo2.EditFlag = refEditFlag; }
 				}
 			}
 			else
 			{
 				cAuthenticationServerInfo2.IsEntryInfo = false;
-				UserAuth.CAuthSetting.SetEditFlag(ref cAuthenticationServerInfo2.EditFlag);
+				{ var refEditFlag = cAuthenticationServerInfo2.EditFlag; UserAuth.CAuthSetting.SetEditFlag(ref refEditFlag); cAuthenticationServerInfo2.EditFlag = refEditFlag; }
 			}
 			return cAuthenticationServerInfo;
 		}
@@ -352,7 +352,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V322toV719.UserAuth
 					ActiveDirectoryDomain = source.ActiveDirectoryDomain
 				}
 			};
-			UserAuth.CAuthSetting.SetEditFlag(ref _CAuthenticationServerInfo.EditFlag);
+			{ var refEditFlag = _CAuthenticationServerInfo.EditFlag; UserAuth.CAuthSetting.SetEditFlag(ref refEditFlag); _CAuthenticationServerInfo.EditFlag = refEditFlag; }
 			return _CAuthenticationServerInfo;
 		}
 
@@ -362,9 +362,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V322toV719.UserAuth
 		/// </summary>
 		private static void SetEditFlag(ref DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
 		{
-			if (enmEditFlag == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Add)
+			if (enmEditFlag == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended)
 			{
-				enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Edit;
+				enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified;
 			}
 		}
 	}

@@ -39,9 +39,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V32toV719.Address
             // Entries with the Other, SecurityFunction or NonSecurityFunction send modes are
             // excluded from conversion.
             DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType SendModeType = source.WhatIsMySendMode();
-            if (SendModeType == DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.Other ||
-                SendModeType == DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.SecurityFunction ||
-                SendModeType == DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NonSecurityFunction)
+            if (SendModeType == DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                SendModeType == DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                SendModeType == DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }
@@ -223,7 +223,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V32toV719.Address
             dCompression.IsJbig = sCompression.IsJbig;
 
             // 差分情報
-            converted.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Add;
+            converted.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended;
 
             return dest;
         }

@@ -321,11 +321,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V32toV719.UserAuth
                     objDest.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
                     // A new entry's edit flag is turned from REPLACE to UPDATE; any other value is
                     // left alone.
-                    SetEditFlag(ref objDest.EditFlag);
+                    { var refEditFlag = objDest.EditFlag; SetEditFlag(ref refEditFlag); objDest.EditFlag = refEditFlag; }
                     break;
                 case "Nds":
                     objDest.IsEntryInfo = false;
-                    SetEditFlag(ref objDest.EditFlag);
+                    { var refEditFlag = objDest.EditFlag; SetEditFlag(ref refEditFlag); objDest.EditFlag = refEditFlag; }
                     break;
                 case "Ntlm":
                     objDest.Index = "1";
@@ -333,7 +333,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V32toV719.UserAuth
                     objDest.ServerType = "Ntlm";
                     objDest.ServerName = source.NtlmDomain;
                     objDest.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                    SetEditFlag(ref objDest.EditFlag);
+                    { var refEditFlag = objDest.EditFlag; SetEditFlag(ref refEditFlag); objDest.EditFlag = refEditFlag; }
                     break;
             }
 
@@ -358,7 +358,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V32toV719.UserAuth
                     ActiveDirectoryDomain = source.ActiveDirectoryDomain,
                 },
             };
-            SetEditFlag( ref objDest.EditFlag);
+            { var refEditFlag = objDest.EditFlag; SetEditFlag( ref refEditFlag); objDest.EditFlag = refEditFlag; }
 
             return objDest;
         }
@@ -370,8 +370,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V32toV719.UserAuth
         private static void SetEditFlag(ref v02Common.CEnumDefine.EEditFlag enmEditFlag)
         {
             // Only REPLACE is changed, to UPDATE; every other flag passes through unchanged.
-            if(enmEditFlag == v02Common.CEnumDefine.EEditFlag.REPLACE)
-                enmEditFlag = v02Common.CEnumDefine.EEditFlag.UPDATE;
+            if(enmEditFlag == v02Common.CEnumDefine.EEditFlag.Modified)
+                enmEditFlag = v02Common.CEnumDefine.EEditFlag.Modified;
         }
     }
 }

@@ -59,8 +59,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V32toV719.UserAuth
                 {
                     switch (objDestList[i].EditFlag)
                     {
-                        case v02Common.CEnumDefine.EEditFlag.REPLACE:
-                        case v02Common.CEnumDefine.EEditFlag.UPDATE:
+                        case v02Common.CEnumDefine.EEditFlag.Modified:
                             // The index array grows by one for each match. It stays null when
                             // nothing matches, and the intIndexCount check guards that case.
                             Array.Resize(ref indexs, (intIndexCount + 1));
@@ -77,9 +76,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V32toV719.UserAuth
                     {
                         switch (source.EditFlag)
                         {
-                            case CEnumDefine.EEditFlag.NOTHING:
-                            case CEnumDefine.EEditFlag.ADD:
-                            case CEnumDefine.EEditFlag.UPDATE:
+                            case CEnumDefine.EEditFlag.Registered:
+                            case CEnumDefine.EEditFlag.Appended:
+                            case CEnumDefine.EEditFlag.Modified:
                                 // This relies on having at least as many matching target slots as
                                 // qualifying source items. Example: 3 such source items and 2
                                 // slots throw IndexOutOfRangeException on the third.

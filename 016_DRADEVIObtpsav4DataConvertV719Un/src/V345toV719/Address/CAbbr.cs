@@ -62,8 +62,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V345toV719.Address
                     // 先に、追加アドレスのみを判定
                     switch (destList[i].EditFlag)
                     {
-                        case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Add:
-                        case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.AddUpdate:
+                        case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended:
                             // The array is regrown by one element per match; for example, with
                             // matches at 5 and 8 it goes from null to [5] to [5, 8].
                             int[] temp = IndexAddObj;
@@ -91,9 +90,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V345toV719.Address
                     // 差分によって変更・削除されたアドレスの処理
                     switch (source.EditFlag)
                     {
-                        case DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add:
-                        case DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.AddUpdate:
-                        case DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Update:
+                        case DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // ※機能コード毎送信▲、非セキュリティ機能▲を表示しないように変更
                             if (IsEnableSendMode(source) == true)
                             {
@@ -126,9 +124,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V345toV719.Address
             // Returns false, meaning skip, for the Other, SecurityFunction and NonSecurityFunction
             // send modes; every other mode is converted.
             DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.SendModeType SendModeType = source.WhatIsMySendMode();
-            if (SendModeType == DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.SendModeType.Other ||
-                SendModeType == DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.SendModeType.SecurityFunction ||
-                SendModeType == DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.SendModeType.NonSecurityFunction)
+            if (SendModeType == DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                SendModeType == DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                SendModeType == DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }

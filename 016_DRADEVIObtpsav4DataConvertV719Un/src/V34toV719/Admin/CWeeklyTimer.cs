@@ -38,8 +38,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V34toV719.Admin
                 }
                 // The same field is passed by ref and also assigned from the return value; both
                 // refer to one object, so a null field is filled either way.
-                withBlock.LunchTime = ConvertLunchTime(source.LunchTime, ref withBlock.LunchTime);
-                withBlock.OverTime = ConvertOverTime(source.OverTime, ref withBlock.OverTime);
+                { var refLunchTime = withBlock.LunchTime; withBlock.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); withBlock.LunchTime = refLunchTime; }
+                { var refOverTime = withBlock.OverTime; withBlock.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); withBlock.OverTime = refOverTime; }
                 {
                     // Permission is updated in place, so dest must already hold a non-null
                     // Permission object.

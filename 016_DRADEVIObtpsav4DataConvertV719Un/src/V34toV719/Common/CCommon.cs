@@ -18,22 +18,16 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V34toV719.Common
         {
             switch (objEditFlag)
             {
-                case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete:
-                    return (CEnumDefine.EEditFlag.Delete);
-                case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None:
-                    return (CEnumDefine.EEditFlag.None);
-                case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Append:
-                    return (CEnumDefine.EEditFlag.Append);
-                case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Update:
-                    return (CEnumDefine.EEditFlag.Update);
-                case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.BeAppend:
-                    return (CEnumDefine.EEditFlag.BeAppend);
-                case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.BeDelete:
-                    return (CEnumDefine.EEditFlag.BeDelete);
-                case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.BeUpdate:
-                    return (CEnumDefine.EEditFlag.BeUpdate);
+                case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                    return (CEnumDefine.EEditFlag.Deleted);
+                case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered:
+                    return (CEnumDefine.EEditFlag.Registered);
+                case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended:
+                    return (CEnumDefine.EEditFlag.Appended);
+                case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified:
+                    return (CEnumDefine.EEditFlag.Modified);
                 default:
-                    return (CEnumDefine.EEditFlag.Update);
+                    return (CEnumDefine.EEditFlag.Modified);
             }
         }
 

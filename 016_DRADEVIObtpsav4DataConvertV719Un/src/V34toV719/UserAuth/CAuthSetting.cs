@@ -66,25 +66,25 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V34toV719.UserAuth
                         // The newer format uses string levels. At this server level they come only
                         // from the old booleans, so the result is All or Off and never BlackOnly.
                         if (source.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy == true)// Copy
-                            objDest5.EnableCopy2 = CEnumDefine.EEnableCopy2.All.ToString();
+                            objDest5.EnableCopy2 = Dev.CFunctionLimit.FUNC_ENABLE_ALL;
                         else
-                            objDest5.EnableCopy2 = CEnumDefine.EEnableCopy2.Off.ToString();
+                            objDest5.EnableCopy2 = Dev.CFunctionLimit.FUNC_COMMON_OFF;
                         if (source.AuthMode.ServerSetting.FunctionLimit.IsEnableScan == true)//Scan
-                            objDest5.EnableScan2 = CEnumDefine.EEnableScan2.All.ToString();
+                            objDest5.EnableScan2 = Dev.CFunctionLimit.FUNC_ENABLE_ALL;
                         else
-                            objDest5.EnableScan2 = CEnumDefine.EEnableScan2.Off.ToString();
+                            objDest5.EnableScan2 = Dev.CFunctionLimit.FUNC_COMMON_OFF;
                         if (source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend == true)//Print Send
-                            objDest5.EnablePrintSend2 = CEnumDefine.EEnablePrintSend2.All.ToString();
+                            objDest5.EnablePrintSend2 = Dev.CFunctionLimit.FUNC_ENABLE_ALL;
                         else
-                            objDest5.EnablePrintSend2 = CEnumDefine.EEnablePrintSend2.Off.ToString();
+                            objDest5.EnablePrintSend2 = Dev.CFunctionLimit.FUNC_COMMON_OFF;
                         if (source.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend == true)//Fax Send
-                            objDest5.EnableFaxSend2 = CEnumDefine.EEnableFaxSend2.All.ToString();
+                            objDest5.EnableFaxSend2 = Dev.CFunctionLimit.FUNC_ENABLE_ALL;
                         else
-                            objDest5.EnableFaxSend2 = CEnumDefine.EEnableFaxSend2.Off.ToString();
+                            objDest5.EnableFaxSend2 = Dev.CFunctionLimit.FUNC_COMMON_OFF;
                         if (source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint == true)//Print
-                            objDest5.EnablePrint2 = CEnumDefine.EEnablePrint2.All.ToString();
+                            objDest5.EnablePrint2 = Dev.CFunctionLimit.FUNC_ENABLE_ALL;
                         else
-                            objDest5.EnablePrint2 = CEnumDefine.EEnablePrint2.Off.ToString();
+                            objDest5.EnablePrint2 = Dev.CFunctionLimit.FUNC_COMMON_OFF;
                     }
                     // This is set back to null before each conversion, because ConvertList fills a
                     // non-null dest in place. Without the reset, every list entry would be the
@@ -113,7 +113,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V34toV719.UserAuth
                     objDest4.AuthenticationServerInfoList = new Dev.CAuthenticationServerInfoList();
                     // Server entries are built only for the Server auth type. For any other type
                     // j2 stays 1 and every slot is filled with a blank entry.
-                    if (strAuthType == CEnumDefine.EAuthTypeUnspe.Server.ToString())
+                    if (strAuthType == DevUserAuth34.Parameter.CAuthMode.AuthType_Server)
                     {
                         string _with1 = source.AuthMode.ServerSetting.ServerType;
                         switch (_with1)
@@ -191,55 +191,55 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V34toV719.UserAuth
                         if (source.PublicUserSetting.FunctionLimit.IsEnablePrint == true)
                         {
                             if (source.PublicUserSetting.ColorPrint.IsPrint == true)
-                                objDest7.EnablePrint2 = CEnumDefine.EEnablePrint2.All.ToString(); // カラー
+                                objDest7.EnablePrint2 = Dev.CFunctionLimit.FUNC_ENABLE_ALL; // カラー
                             else if (source.PublicUserSetting.BwPrint.IsPrint == true)
-                                objDest7.EnablePrint2 = CEnumDefine.EEnablePrint2.BlackOnly.ToString(); // モノクロ
+                                objDest7.EnablePrint2 = Dev.CFunctionLimit.FUNC_ENABLE_BLACKONLY; // モノクロ
                         }
                         else
-                            objDest7.EnablePrint2 = CEnumDefine.EEnablePrint2.Off.ToString();
+                            objDest7.EnablePrint2 = Dev.CFunctionLimit.FUNC_COMMON_OFF;
                         // This follows the same colour rule as print. If neither colour nor
                         // black-and-white printing is on, the value is left unchanged.
                         if (source.PublicUserSetting.FunctionLimit.IsEnablePrintSend == true)
                         {
                             if (source.PublicUserSetting.ColorPrint.IsPrint == true)
-                                objDest7.EnablePrintSend2 = CEnumDefine.EEnablePrintSend2.All.ToString(); // カラー
+                                objDest7.EnablePrintSend2 = Dev.CFunctionLimit.FUNC_ENABLE_ALL; // カラー
                             else if (source.PublicUserSetting.BwPrint.IsPrint == true)
-                                objDest7.EnablePrintSend2 = CEnumDefine.EEnablePrintSend2.BlackOnly.ToString(); // モノクロ
+                                objDest7.EnablePrintSend2 = Dev.CFunctionLimit.FUNC_ENABLE_BLACKONLY; // モノクロ
                         }
                         else
-                            objDest7.EnablePrintSend2 = CEnumDefine.EEnablePrint2.Off.ToString();
+                            objDest7.EnablePrintSend2 = Dev.CFunctionLimit.FUNC_COMMON_OFF;
                         // Scan has no "unchanged" case when enabled. Without colour send it falls
                         // to BlackOnly.
                         if (source.PublicUserSetting.FunctionLimit.IsEnableScan == true)
                         {
                             if (source.PublicUserSetting.ColorSend.IsSend == true)
-                                objDest7.EnableScan2 = CEnumDefine.EEnableScan2.All.ToString(); // カラー
+                                objDest7.EnableScan2 = Dev.CFunctionLimit.FUNC_ENABLE_ALL; // カラー
                             else
-                                objDest7.EnableScan2 = CEnumDefine.EEnableScan2.BlackOnly.ToString(); // モノクロ
+                                objDest7.EnableScan2 = Dev.CFunctionLimit.FUNC_ENABLE_BLACKONLY; // モノクロ
                         }
                         else
-                            objDest7.EnableScan2 = CEnumDefine.EEnableScan2.Off.ToString();
+                            objDest7.EnableScan2 = Dev.CFunctionLimit.FUNC_COMMON_OFF;
                         // Copy uses the print colour settings, not the send settings, so print and
                         // copy share one colour rule.
                         if (source.PublicUserSetting.FunctionLimit.IsEnableCopy == true)
                         {
                             if (source.PublicUserSetting.ColorPrint.IsPrint == true)
-                                objDest7.EnableCopy2 = CEnumDefine.EEnableCopy2.All.ToString(); // カラー
+                                objDest7.EnableCopy2 = Dev.CFunctionLimit.FUNC_ENABLE_ALL; // カラー
                             else if (source.PublicUserSetting.BwPrint.IsPrint == true)
-                                objDest7.EnableCopy2 = CEnumDefine.EEnableCopy2.BlackOnly.ToString(); // モノクロ
+                                objDest7.EnableCopy2 = Dev.CFunctionLimit.FUNC_ENABLE_BLACKONLY; // モノクロ
                         }
                         else
-                            objDest7.EnableCopy2 = CEnumDefine.EEnableCopy2.Off.ToString();
+                            objDest7.EnableCopy2 = Dev.CFunctionLimit.FUNC_COMMON_OFF;
                         // Fax follows the same rule as scan and is decided by colour send only.
                         if (source.PublicUserSetting.FunctionLimit.IsEnableFaxSend == true)
                         {
                             if (source.PublicUserSetting.ColorSend.IsSend == true)
-                                objDest7.EnableFaxSend2 = CEnumDefine.EEnableFaxSend2.All.ToString(); // カラー
+                                objDest7.EnableFaxSend2 = Dev.CFunctionLimit.FUNC_ENABLE_ALL; // カラー
                             else
-                                objDest7.EnableFaxSend2 = CEnumDefine.EEnableFaxSend2.BlackOnly.ToString(); // モノクロ
+                                objDest7.EnableFaxSend2 = Dev.CFunctionLimit.FUNC_ENABLE_BLACKONLY; // モノクロ
                         }
                         else
-                            objDest7.EnableFaxSend2 = CEnumDefine.EEnableFaxSend2.Off.ToString();
+                            objDest7.EnableFaxSend2 = Dev.CFunctionLimit.FUNC_COMMON_OFF;
                     }
                     {
                         // The limits below are written into the existing sub-objects of the public
@@ -301,13 +301,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V34toV719.UserAuth
                         objDest2.ServerName = source.ActiveDirectoryDomain;
                         objDest2.ServerType = "ActiveDirectory";
                         objDest2.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-                        SetEditFlag(ref objDest2.EditFlag);
+                        { var refEditFlag = objDest2.EditFlag; SetEditFlag(ref refEditFlag); objDest2.EditFlag = refEditFlag; }
                         break;
                     case "Nds":
                         // The Nds entry is marked as not an entry and gets no Index, server name
                         // or type.
                         objDest2.IsEntryInfo = false;
-                        SetEditFlag(ref objDest2.EditFlag);
+                        { var refEditFlag = objDest2.EditFlag; SetEditFlag(ref refEditFlag); objDest2.EditFlag = refEditFlag; }
                         break;
                     case "Ntlm":
                         objDest2.Index = "1";
@@ -315,7 +315,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V34toV719.UserAuth
                         objDest2.ServerType = "Ntlm";
                         objDest2.ServerName = source.NtlmDomain;
                         objDest2.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                        SetEditFlag(ref objDest2.EditFlag);
+                        { var refEditFlag = objDest2.EditFlag; SetEditFlag(ref refEditFlag); objDest2.EditFlag = refEditFlag; }
                         break;
                 }
             }
@@ -338,7 +338,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V34toV719.UserAuth
             };
             // The edit flag is adjusted after construction, so a new entry marked UnEdit is
             // recorded as Add.
-            SetEditFlag(ref objDest.EditFlag);
+            { var refEditFlag = objDest.EditFlag; SetEditFlag(ref refEditFlag); objDest.EditFlag = refEditFlag; }
             return objDest;
         }
 
@@ -350,9 +350,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V34toV719.UserAuth
         private static void SetEditFlag(ref CEnumDefine.EEditFlag enmEditFlag)
         {
             // Only UnEdit is promoted to Add. Del, Mod and any other flag are kept as they are.
-            if (enmEditFlag == CEnumDefine.EEditFlag.UnEdit)
+            if (enmEditFlag == CEnumDefine.EEditFlag.Registered)
             {
-                enmEditFlag = CEnumDefine.EEditFlag.Add;
+                enmEditFlag = CEnumDefine.EEditFlag.Appended;
             }
         }
 

@@ -59,7 +59,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V34toV719.UserAuth
                 {
                     // Entries flagged Del or UnEdit count as free and may be overwritten. Entries
                     // flagged Add or Mod are kept.
-                    if (_with1[i].EditFlag == CEnumDefine.EEditFlag.Del || _with1[i].EditFlag == CEnumDefine.EEditFlag.UnEdit)
+                    if (_with1[i].EditFlag == CEnumDefine.EEditFlag.Deleted || _with1[i].EditFlag == CEnumDefine.EEditFlag.Registered)
                     {
                         //配列サイズの再定義
                         int[] arrWork = arr;
@@ -85,7 +85,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V34toV719.UserAuth
                         // Only source items whose flag is at most Add, or is Mod, are moved. They
                         // fill the free slots in order, so the first such item goes to arr[0], the
                         // next to arr[1], and so on.
-                        if (sourceItem.EditFlag <= DevCommon34.CEnumDefine.EEditFlag.Add || sourceItem.EditFlag == DevCommon34.CEnumDefine.EEditFlag.Mod)
+                        if (sourceItem.EditFlag <= DevCommon34.CEnumDefine.EEditFlag.Appended || sourceItem.EditFlag == DevCommon34.CEnumDefine.EEditFlag.Modified)
                         {
                             //Index×EditFlag(1単位)を指定IndexのObjectに変換
                             ConvertItem(sourceItem, _with1[(arr[returnValue])]);
@@ -235,38 +235,38 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V34toV719.UserAuth
                 // gives All, black-and-white only gives BlackOnly, and neither gives Off.
                 if (source.ColorPrint.IsPrint == true && source.BwPrint.IsPrint == true)
                 {
-                    _with16.EnableCopy2 = CEnumDefine.EEnableCopy2.All.ToString();
-                    _with16.EnablePrintSend2 = CEnumDefine.EEnablePrintSend2.All.ToString();
-                    _with16.EnablePrint2 = CEnumDefine.EEnablePrint2.All.ToString();
+                    _with16.EnableCopy2 = Dev.CFunctionLimit.FUNC_ENABLE_ALL;
+                    _with16.EnablePrintSend2 = Dev.CFunctionLimit.FUNC_ENABLE_ALL;
+                    _with16.EnablePrint2 = Dev.CFunctionLimit.FUNC_ENABLE_ALL;
                 }
                 else if (source.ColorPrint.IsPrint == false && source.BwPrint.IsPrint == true)
                 {
-                    _with16.EnableCopy2 = CEnumDefine.EEnableCopy2.BlackOnly.ToString();
-                    _with16.EnablePrintSend2 = CEnumDefine.EEnablePrintSend2.BlackOnly.ToString();
-                    _with16.EnablePrint2 = CEnumDefine.EEnablePrint2.BlackOnly.ToString();
+                    _with16.EnableCopy2 = Dev.CFunctionLimit.FUNC_ENABLE_BLACKONLY;
+                    _with16.EnablePrintSend2 = Dev.CFunctionLimit.FUNC_ENABLE_BLACKONLY;
+                    _with16.EnablePrint2 = Dev.CFunctionLimit.FUNC_ENABLE_BLACKONLY;
                 }
                 else if (source.ColorPrint.IsPrint == true && source.BwPrint.IsPrint == false)
                 {
-                    _with16.EnableCopy2 = CEnumDefine.EEnableCopy2.All.ToString();
-                    _with16.EnablePrintSend2 = CEnumDefine.EEnablePrintSend2.All.ToString();
-                    _with16.EnablePrint2 = CEnumDefine.EEnablePrint2.All.ToString();
+                    _with16.EnableCopy2 = Dev.CFunctionLimit.FUNC_ENABLE_ALL;
+                    _with16.EnablePrintSend2 = Dev.CFunctionLimit.FUNC_ENABLE_ALL;
+                    _with16.EnablePrint2 = Dev.CFunctionLimit.FUNC_ENABLE_ALL;
                 }
                 else
                 {
-                    _with16.EnableCopy2 = CEnumDefine.EEnableCopy2.Off.ToString();
-                    _with16.EnablePrintSend2 = CEnumDefine.EEnablePrintSend2.Off.ToString();
-                    _with16.EnablePrint2 = CEnumDefine.EEnablePrint2.Off.ToString();
+                    _with16.EnableCopy2 = Dev.CFunctionLimit.FUNC_COMMON_OFF;
+                    _with16.EnablePrintSend2 = Dev.CFunctionLimit.FUNC_COMMON_OFF;
+                    _with16.EnablePrint2 = Dev.CFunctionLimit.FUNC_COMMON_OFF;
                 }
                 // Scan and fax have no Off here. Without colour send they become BlackOnly.
                 if (source.ColorSend.IsSend == true)
                 {
-                    _with16.EnableFaxSend2 = CEnumDefine.EEnableFaxSend2.All.ToString();
-                    _with16.EnableScan2 = CEnumDefine.EEnableScan2.All.ToString();
+                    _with16.EnableFaxSend2 = Dev.CFunctionLimit.FUNC_ENABLE_ALL;
+                    _with16.EnableScan2 = Dev.CFunctionLimit.FUNC_ENABLE_ALL;
                 }
                 else
                 {
-                    _with16.EnableFaxSend2 = CEnumDefine.EEnableFaxSend2.BlackOnly.ToString();
-                    _with16.EnableScan2 = CEnumDefine.EEnableScan2.BlackOnly.ToString();
+                    _with16.EnableFaxSend2 = Dev.CFunctionLimit.FUNC_ENABLE_BLACKONLY;
+                    _with16.EnableScan2 = Dev.CFunctionLimit.FUNC_ENABLE_BLACKONLY;
                 }
             }
             // Custom patterns have no counterpart in the old format, so they are always disabled.

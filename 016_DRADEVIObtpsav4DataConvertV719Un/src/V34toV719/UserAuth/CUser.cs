@@ -65,8 +65,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V34toV719.UserAuth
                     // flag is skipped and keeps its position in the destination.
                     switch (DestCopy[i].EditFlag)
                     {
-                        case CEnumDefine.EEditFlag.Append:
-                        case CEnumDefine.EEditFlag.BeAppend:
+                        case CEnumDefine.EEditFlag.Appended:
                             // インデックス格納用の配列の要素数が足りなかったら増やす
                             if (TargetIndex == null || intTargetCount > TargetIndex.Length - 1)
                             {
@@ -99,9 +98,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V34toV719.UserAuth
                         // index, and so on.
                         switch (objsourceListItem.EditFlag)
                         {
-                            case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None:
-                            case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete:
-                            case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Update:
+                            case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                            case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 // The counter is not checked against intTargetCount, so there must
                                 // be no more qualifying source rows than collected targets, or
                                 // TargetIndex is read past its end.

@@ -69,8 +69,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V401toV719.Address
                     // intStartIndex on keep their contents.
                     switch (destList[i].EditFlag)
                     {
-                        case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.CHANGE:
-                        case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.NEW:
+                        case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
+                        case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended:
                             // The array grows by one element per match, so with three matching
                             // slots at indexes 4, 7 and 9 it ends as {4, 7, 9}.
                             Array.Resize(ref aryIndex, intCountNoEdit + 1);
@@ -91,9 +91,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V401toV719.Address
                         // other flag is passed over and does not use up a destination slot.
                         switch (sourceItem.EditFlag)
                         {
-                            case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NON:
-                            case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.DELETE:
-                            case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.CHANGE:
+                            case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                            case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 // The same send-mode filter as CreateCollection applies, so
                                 // fax-type entries never use up a slot.
                                 if (IsEnableSendMode(sourceItem))
@@ -127,9 +127,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V401toV719.Address
             // are kept.
             DataObjectV401.Device.Common.CEnumDefine.SendModeType type = source.WhatIsMySendMode();
             // NONE, FAX and IFAX entries are left out; every other send mode is kept.
-            if (type == DataObjectV401.Device.Common.CEnumDefine.SendModeType.NONE ||
-                type == DataObjectV401.Device.Common.CEnumDefine.SendModeType.FAX ||
-                type == DataObjectV401.Device.Common.CEnumDefine.SendModeType.IFAX)
+            if (type == DataObjectV401.Device.Common.CEnumDefine.SendModeType.None ||
+                type == DataObjectV401.Device.Common.CEnumDefine.SendModeType.Fax ||
+                type == DataObjectV401.Device.Common.CEnumDefine.SendModeType.Ifax)
             {
                 // A false result keeps the entry out of both CreateCollection and MoveCollection.
                 return false;

@@ -53,8 +53,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V401toV719.UserAuth
                     //AddedNewとModifyの件数およびそのインデックスを控える
                     switch (destList[i].EditFlag)
                     {
-                        case NDataObj.Device.Common.CEnumDefine.EEditFlag.AddedNew:
-                        case NDataObj.Device.Common.CEnumDefine.EEditFlag.Modify:
+                        case NDataObj.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case NDataObj.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // The array grows by one element per match. It ends up holding the
                             // dest indexes whose flag is AddedNew or Modify, in order.
                             Array.Resize<int>(ref intDestSrc, intDestSrc_idx + 1);
@@ -79,9 +79,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V401toV719.UserAuth
                         //発信側の書き込みフラグを見る。
                         switch (source.EditFlag)
                         {
-                            case E201::Device.Common.CEnumDefine.EEditFlag.NonEdit:
-                            case E201::Device.Common.CEnumDefine.EEditFlag.AddedNew:
-                            case E201::Device.Common.CEnumDefine.EEditFlag.Modify:
+                            case E201::Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case E201::Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case E201::Device.Common.CEnumDefine.EEditFlag.Modified:
                                 ConvertItem(source, destList[intDestSrc[intSourList_idx]]);
                                 intSourList_idx++;
                                 break;

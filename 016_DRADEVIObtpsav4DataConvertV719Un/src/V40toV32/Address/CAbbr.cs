@@ -51,9 +51,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V40toV32.Address
             // Authenticate, track-limit and easy track-limit modes count as not enabled; any other
             // send mode counts as enabled.
             E40::CEnumDefine.SendModeType eSendMode = source.WhatIsMySendMode();
-			if ((eSendMode == E40::CEnumDefine.SendModeType.AuthenticateMode) ||
-				(eSendMode == E40::CEnumDefine.SendModeType.TrackLimitMode) ||
-				(eSendMode == E40::CEnumDefine.SendModeType.TrackLimitEasyMode)) {
+			if ((eSendMode == E40::CEnumDefine.SendModeType.NotRegistered) ||
+				(eSendMode == E40::CEnumDefine.SendModeType.NotRegistered) ||
+				(eSendMode == E40::CEnumDefine.SendModeType.NotRegistered)) {
 					return false;
 			} else {
 				return true;

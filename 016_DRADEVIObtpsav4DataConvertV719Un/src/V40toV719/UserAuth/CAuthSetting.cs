@@ -370,11 +370,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V40toV719.UserAuth
                     dest.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
                     // A new entry is marked as Add so that it is registered. Entries with any
                     // other flag keep it.
-                    SetEditFlag(ref dest.EditFlag);
+                    { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
                     break;
                 case "Nds":
                     dest.IsEntryInfo = false;
-                    SetEditFlag(ref dest.EditFlag);
+                    { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
                     break;
                 case "Ntlm":
                     dest.Index = "1";
@@ -382,7 +382,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V40toV719.UserAuth
                     dest.ServerType = "Ntlm";
                     dest.ServerName = source.NtlmDomain;
                     dest.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                    SetEditFlag(ref dest.EditFlag);
+                    { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
                     break;
             }
             return dest;
@@ -402,7 +402,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V40toV719.UserAuth
                 ServerName = source.ActiveDirectoryDomain,
                 ActiveDirectoryInfo = { ActiveDirectoryDomain = source.ActiveDirectoryDomain }
             };
-            SetEditFlag(ref dest.EditFlag);
+            { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
             return dest;
         }
 
@@ -411,9 +411,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V40toV719.UserAuth
         /// </summary>
         private static void SetEditFlag(ref DataObjectV719.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
         {
-            if (enmEditFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Unregistered)
+            if (enmEditFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.NotRegistered)
             {
-                enmEditFlag = DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Add;
+                enmEditFlag = DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended;
             }
         }
     }

@@ -61,8 +61,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V40toV719.UserAuth
                 {
                     switch (destList[intCnt].EditFlag)
                     {
-                        case od.Device.Common.CEnumDefine.EEditFlag.Delete: //削除対象
-                        case od.Device.Common.CEnumDefine.EEditFlag.Unregistered:  //登録対象
+                        case od.Device.Common.CEnumDefine.EEditFlag.Deleted: //削除対象
+                        case od.Device.Common.CEnumDefine.EEditFlag.NotRegistered:  //登録対象
                             // The index array grows by one element for each match, and for no
                             // match it stays null, which is why the count is checked before it is
                             // read.
@@ -84,9 +84,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V40toV719.UserAuth
                         // skipped and does not take up a slot.
                         switch (wkSourceTrackInfo.EditFlag)
                         {
-                            case id.Device.Common.CEnumDefine.EEditFlag.No_Change:
-                            case id.Device.Common.CEnumDefine.EEditFlag.Add:
-                            case id.Device.Common.CEnumDefine.EEditFlag.Change:
+                            case id.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case id.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case id.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 //変換
                                 ConvertItem(wkSourceTrackInfo, destList[EditFlagAddToregistered[intConvertedCount]]);
                                 intConvertedCount += 1;

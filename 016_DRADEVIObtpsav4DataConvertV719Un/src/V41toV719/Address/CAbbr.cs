@@ -63,8 +63,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V41toV719.Address
                 {
                     switch (newDestlist[intIndex].EditFlag)
                     {
-                        case V719.Device.Common.CEnumDefine.EEditFlag.New:
-                        case V719.Device.Common.CEnumDefine.EEditFlag.Updated:
+                        case V719.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case V719.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // The index array is grown by one slot each time, copying the earlier
                             // indexes across, so it always holds exactly intEditFlagCnt entries.
                             int[] strBakCulInfo = arrEditFlagIndex;
@@ -91,9 +91,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V41toV719.Address
                     {
                         switch (source.EditFlag)
                         {
-                            case V41.Device.Common.CEnumDefine.EEditFlag.None:
-                            case V41.Device.Common.CEnumDefine.EEditFlag.New:
-                            case V41.Device.Common.CEnumDefine.EEditFlag.Updated:
+                            case V41.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case V41.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case V41.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 if (IsEnableSendMode(source) == true)
                                 {
                                     // If more source entries qualify than destination indexes were
@@ -131,11 +131,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V41toV719.Address
             // Only E-filing, spool fax and spool print send modes are rejected; every other mode,
             // including any added later, is treated as enabled.
             V41.Device.Common.CEnumDefine.SendModeType checkSendMode = source.WhatIsMySendMode();
-            if (checkSendMode == V41.Device.Common.CEnumDefine.SendModeType.Efiling)
+            if (checkSendMode == V41.Device.Common.CEnumDefine.SendModeType.NotRegistered)
                 return false;
-            else if (checkSendMode == V41.Device.Common.CEnumDefine.SendModeType.SpoolFax)
+            else if (checkSendMode == V41.Device.Common.CEnumDefine.SendModeType.Fax)
                 return false;
-            else if (checkSendMode == V41.Device.Common.CEnumDefine.SendModeType.SpoolPrint)
+            else if (checkSendMode == V41.Device.Common.CEnumDefine.SendModeType.NotRegistered)
                 return false;
             return true;
         }
@@ -394,7 +394,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V41toV719.Address
             // its default value.
             n.SetDefault(true);
             object target = n;
-            DataConvertV719.UnityToUnity.V41toV719.Common.CTransferByReflection.Transfer(source, ref target, DataConvertV719.UnityToUnity.V41toV719.Common.CTransferByReflection.CopyMethod.PropToField);
+            DataConvertV719.UnityToUnity.CTransferByReflection.Transfer(source, ref target, DataConvertV719.UnityToUnity.CTransferByReflection.CopyMethod.PropToField);
             // The edit flag is set explicitly after the transfer so it goes through the version
             // mapping instead of being copied by reflection.
             n.EditFlag = DataConvertV719.UnityToUnity.V41toV719.Common.CCommon.GetEditFlag(source.EditFlag);

@@ -38,8 +38,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V41toV719.Address
 
             n.SetDefault(true);
             object target = n;
-            DataConvertV719.UnityToUnity.V41toV719.Common.CTransferByReflection
-                .Transfer(source, ref target, DataConvertV719.UnityToUnity.V41toV719.Common.CTransferByReflection.CopyMethod.PropToField);
+            DataConvertV719.UnityToUnity.CTransferByReflection
+                .Transfer(source, ref target, DataConvertV719.UnityToUnity.CTransferByReflection.CopyMethod.PropToField);
             // The edit flag is set explicitly after the transfer so it goes through the version
             // mapping instead of being copied by reflection.
             n.EditFlag = DataConvertV719.UnityToUnity.V41toV719.Common.CCommon.GetEditFlag(source.EditFlag);

@@ -59,8 +59,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V421toV719.Address
                 {
                     switch (destObj[i].EditFlag)
                     {
-                        case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.UPDATE:
-                        case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.DELETE:
+                        case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
+                        case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             // The array grows by one element per matching slot. With matching
                             // slots at 2, 5 and 7, intKeyIndex ends as {2, 5, 7} and intKeyCount
                             // is 3.
@@ -82,9 +82,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V421toV719.Address
                         {
                             // Only NON, NEW and UPDATE source entries are written. Source entries
                             // with any other flag are skipped, and they use up no slot.
-                            case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NON:
-                            case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NEW:
-                            case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.UPDATE:
+                            case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 //送信属性の判定
                                 if (CAbbr.IsEnableSendMode(sourceData))
                                 {
@@ -119,11 +119,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V421toV719.Address
             DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType mode = source.WhatIsMySendMode();
             switch (mode)
             {
-                case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.INTELLIGENT_BOX:
-                case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.SEISYOU_KANRYOUJIHOUKOKU:
-                case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.KEISAI_KANRYOUJIHOUKOKU:
-                case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.NO_EXITS_MODE:
-                case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.HOKANYOU:
+                case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.Box:
+                case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered:
                     return false;
             }
             return true;

@@ -50,7 +50,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V422toV719.Address
         {
           #region IFで、変更箇所のみ処理を行う
           DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag destFlag = destList[intLoopCounter].EditFlag;
-          if ((destFlag == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.NoChange) || (destFlag == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.None))
+          if ((destFlag == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered) || (destFlag == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered))
           {
             // Grows the index array by one per match, copying the old contents across. For
             // example, holding {2, 5}, it becomes a length 3 array {2, 5, _} before the new index
@@ -76,7 +76,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V422toV719.Address
             #region EditFlagが変更パターンであれば
             // Only source entries flagged Add, Update or Delete are written. Unchanged source
             // entries never use up a slot.
-            if ((sourceItem.EditFlag == DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add) || (sourceItem.EditFlag == DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Update) || (sourceItem.EditFlag == DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete))
+            if ((sourceItem.EditFlag == DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended) || (sourceItem.EditFlag == DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified) || (sourceItem.EditFlag == DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted))
             {
               #region インスタンスを作成する
               // The same send mode filter as CreateCollection, so skipped destinations do not
@@ -109,8 +109,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V422toV719.Address
     {
       switch (source.WhatIsMySendMode())
       {
-        case DataObjectV422.Device.Common.CEnumDefine.SendModeType.NothingAddress:  // Nothingönà»äOÇÃÇ›
-        case DataObjectV422.Device.Common.CEnumDefine.SendModeType.Print:
+        case DataObjectV422.Device.Common.CEnumDefine.SendModeType.None:  // Nothingönà»äOÇÃÇ›
+        case DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered:
         case DataObjectV422.Device.Common.CEnumDefine.SendModeType.Fax:
           return false;
       }

@@ -83,7 +83,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V42toV719.Address
                     V719Device.Common.CEnumDefine.EEditFlag iDestEditFLag = destList[i].EditFlag;
                     // Only Add and Update slots are collected; slots with any other flag keep
                     // their contents.
-                    if (iDestEditFLag == V719Device.Common.CEnumDefine.EEditFlag.Add || iDestEditFLag == V719Device.Common.CEnumDefine.EEditFlag.Update)
+                    if (iDestEditFLag == V719Device.Common.CEnumDefine.EEditFlag.Appended || iDestEditFLag == V719Device.Common.CEnumDefine.EEditFlag.Modified)
                     {
                         // The array grows by one element for each match, so after three matches it
                         // holds three positions in scan order.
@@ -106,9 +106,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V42toV719.Address
                         V42Device.Common.CEnumDefine.EEditFlag iEditFlag = source.EditFlag;
                         //Add,Update,Certificateは処理を行わない
                         if ((
-                            (iEditFlag == V42Device.Common.CEnumDefine.EEditFlag.None)
-                            || (iEditFlag == V42Device.Common.CEnumDefine.EEditFlag.Delete)
-                            || (iEditFlag == V42Device.Common.CEnumDefine.EEditFlag.NoChange)))
+                            (iEditFlag == V42Device.Common.CEnumDefine.EEditFlag.Registered)
+                            || (iEditFlag == V42Device.Common.CEnumDefine.EEditFlag.Deleted)
+                            || (iEditFlag == V42Device.Common.CEnumDefine.EEditFlag.Registered)))
                         {
                             // Source entries that IsEnableSendMode rejects are skipped without
                             // consuming a slot, matching the filtering in CreateCollection.
@@ -157,9 +157,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V42toV719.Address
             {
                 // These three send modes are the destinations the newer format cannot send to;
                 // every other mode, including any added later, is accepted.
-                case V42Device.Common.CEnumDefine.SendModeType.HomeShortcut:
-                case V42Device.Common.CEnumDefine.SendModeType.WikiURLList:
-                case V42Device.Common.CEnumDefine.SendModeType.BlogURLList:
+                case V42Device.Common.CEnumDefine.SendModeType.NotRegistered:
                     return false;
                 default:
                     return true;

@@ -60,8 +60,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V50toV719.Address
                 {
                     // Only rows whose V719 edit flag is AfterReadData or AfterEdit count as
                     // overwritable; all other rows are left untouched.
-                    if (move_to_list[i].EditFlag == Add_v719_commn.CEnumDefine.EEditFlag.AfterReadData ||
-                        move_to_list[i].EditFlag == Add_v719_commn.CEnumDefine.EEditFlag.AfterEdit)
+                    if (move_to_list[i].EditFlag == Add_v719_commn.CEnumDefine.EEditFlag.Appended ||
+                        move_to_list[i].EditFlag == Add_v719_commn.CEnumDefine.EEditFlag.Modified)
                     {
                         int[] p = pointIndex;
                         // The array grows by one slot for each matching row, and earlier slots are
@@ -84,9 +84,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V50toV719.Address
                     {
                         // Only V50 entries flagged NotSet, AfterAdd or AfterWrite are moved
                         // across.
-                        if ((s.EditFlag == Add_v50_commn.CEnumDefine.EEditFlag.NotSet) ||
-                            (s.EditFlag == Add_v50_commn.CEnumDefine.EEditFlag.AfterAdd) ||
-                            (s.EditFlag == Add_v50_commn.CEnumDefine.EEditFlag.AfterWrite))
+                        if ((s.EditFlag == Add_v50_commn.CEnumDefine.EEditFlag.Registered) ||
+                            (s.EditFlag == Add_v50_commn.CEnumDefine.EEditFlag.Appended) ||
+                            (s.EditFlag == Add_v50_commn.CEnumDefine.EEditFlag.Registered))
                         {
                             // 送信先が有効な場合のみ処理を行う
                             if (IsEnableSendMode(s))
@@ -126,9 +126,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V50toV719.Address
             // 以下のSendModeのデータは保持しない
             switch (v50SendMode)
             {
-                case Add_v50_commn.CEnumDefine.SendModeType.Off:
-                case Add_v50_commn.CEnumDefine.SendModeType.Bonjour:
-                case Add_v50_commn.CEnumDefine.SendModeType.EJFilingWithAuth:
+                case Add_v50_commn.CEnumDefine.SendModeType.None:
+                case Add_v50_commn.CEnumDefine.SendModeType.NotRegistered:
                     return false;
                 default:
                     return true;

@@ -55,7 +55,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V511stoV719.Address
                 for (int i = intStartIndex; i <= addressList.Count - 1; i++)
                 {
                     var editFlag = addressList[i].EditFlag;
-                    if (editFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Add || editFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Update)
+                    if (editFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended || editFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified)
                     {
                         // The array grows by one on each hit and the earlier indexes are copied
                         // across. For example, hits at 2 and 5 give {2, 5}.
@@ -78,9 +78,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V511stoV719.Address
                     {
                         var editFlag = source.EditFlag;
                         // Entries with any other edit flag are not moved and use up no slot.
-                        if (editFlag == DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.None ||
-                            editFlag == DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Add ||
-                            editFlag == DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Update)
+                        if (editFlag == DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered ||
+                            editFlag == DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended ||
+                            editFlag == DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified)
                         {
                             // The same send-mode filter as CreateCollection, so excluded modes
                             // also use up no slot.
@@ -107,9 +107,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V511stoV719.Address
         {
             // Returns false only for the three modes that are not carried into the new format.
             DataObjectV511s.Device.Common.CEnumDefine.SendModeType sendMode = source.WhatIsMySendMode();
-            if (sendMode == DataObjectV511s.Device.Common.CEnumDefine.SendModeType.FaxGW ||
-                sendMode == DataObjectV511s.Device.Common.CEnumDefine.SendModeType.WebService ||
-                sendMode == DataObjectV511s.Device.Common.CEnumDefine.SendModeType.WebService2)
+            if (sendMode == DataObjectV511s.Device.Common.CEnumDefine.SendModeType.Fax ||
+                sendMode == DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                sendMode == DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }

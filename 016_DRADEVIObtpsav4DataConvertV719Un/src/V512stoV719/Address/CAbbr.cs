@@ -79,8 +79,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V512stoV719.Address
 					DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag temp = CommonList[i].EditFlag;
 					switch (temp)
 					{
-						case V719.Device.Common.CEnumDefine.EEditFlag.INSERT:
-						case V719.Device.Common.CEnumDefine.EEditFlag.UPDATE:
+						case V719.Device.Common.CEnumDefine.EEditFlag.Appended:
+						case V719.Device.Common.CEnumDefine.EEditFlag.Modified:
 							// The array grows by one per match, so its length always equals Count.
 							Array.Resize<int>(ref paramArray, Count + 1);
 							paramArray[Count] = i;
@@ -103,9 +103,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V512stoV719.Address
 						{
 							// Source entries with any other edit flag are neither written nor
 							// counted.
-							case V512s.Device.Common.CEnumDefine.EEditFlag.Unknown:
-							case V512s.Device.Common.CEnumDefine.EEditFlag.Insert:
-							case V512s.Device.Common.CEnumDefine.EEditFlag.Update:
+							case V512s.Device.Common.CEnumDefine.EEditFlag.Registered:
+							case V512s.Device.Common.CEnumDefine.EEditFlag.Appended:
+							case V512s.Device.Common.CEnumDefine.EEditFlag.Modified:
 								if (IsEnableSendMode(oneSource))
 								{
 									// The entry is converted in place, so the object already held
@@ -131,8 +131,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V512stoV719.Address
 		private static bool IsEnableSendMode(DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Address.CAbbr source)
 		{
 			CEnumDefine.SendModeType chk = source.WhatIsMySendMode();
-			if (chk == CEnumDefine.SendModeType.ProgramDestination ||
-				chk == CEnumDefine.SendModeType.NotificationOnly || chk == CEnumDefine.SendModeType.ProgramAndNotification)
+			if (chk == CEnumDefine.SendModeType.NotRegistered ||
+				chk == CEnumDefine.SendModeType.NotRegistered || chk == CEnumDefine.SendModeType.NotRegistered)
 			{
 				//宛先
 				return false;

@@ -65,7 +65,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V515stoV719.Address
                     DataObjectV719.Device.Common.CEnumDefine.EEditFlag eFlag = utilityCollection[i].EditFlag;
                     // Only slots flagged Modify or LicenseChange at or after the start index are
                     // collected as targets to overwrite, in list order.
-                    if ((eFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modify) || (eFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.LicenseChange))
+                    if ((eFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified) || (eFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified))
                     {
                         // The index array grows by one element per match, copying the earlier
                         // indices over, so after n matches it holds exactly n slot numbers.
@@ -91,9 +91,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V515stoV719.Address
                         // has a usable send mode. If more such entries exist than collected slots,
                         // ia_Index is indexed past its end and an IndexOutOfRangeException is
                         // thrown.
-                        if ((eFlag == CEnumDefine.EEditFlag.NoChange)
-                            || (eFlag == CEnumDefine.EEditFlag.Add)
-                            || (eFlag == CEnumDefine.EEditFlag.LicenseChange))
+                        if ((eFlag == CEnumDefine.EEditFlag.Registered)
+                            || (eFlag == CEnumDefine.EEditFlag.Appended)
+                            || (eFlag == CEnumDefine.EEditFlag.Modified))
                         {
                             if (IsEnableSendMode(source))
                             {
@@ -127,9 +127,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V515stoV719.Address
                 = source.WhatIsMySendMode();
             // These three modes are the ones treated as unusable in the newer format; any other
             // mode, including ones added later, is accepted.
-            if (sendMode == CEnumDefine.SendModeType.InvalidMode ||
-                    sendMode == CEnumDefine.SendModeType.UndefinedMode ||
-                    sendMode == CEnumDefine.SendModeType.PcFolder)
+            if (sendMode == CEnumDefine.SendModeType.NotRegistered ||
+                    sendMode == CEnumDefine.SendModeType.NotRegistered ||
+                    sendMode == CEnumDefine.SendModeType.Smb)
             {
                 return false;
             }

@@ -55,7 +55,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V51toV719.Address
 				{
 					CEnumDefine.EEditFlag eFlag = destList[i].EditFlag;
 
-					if( eFlag == CEnumDefine.EEditFlag.Delete || eFlag == CEnumDefine.EEditFlag.Modify )
+					if( eFlag == CEnumDefine.EEditFlag.Deleted || eFlag == CEnumDefine.EEditFlag.Modified )
 					{
 						// Grows the array by one per match and copies the old contents. For
 						// example, with matches at 3 and 7 the array becomes {3} and then {3, 7}.
@@ -81,8 +81,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V51toV719.Address
 				
 						// Only New, Copy and OldCopy entries are moved; others are left out, and
 						// so are entries whose send mode is filtered out.
-						if( eFlag == CEnumDefineSource.EEditFlag.New ||
-							eFlag == CEnumDefineSource.EEditFlag.Copy || eFlag == CEnumDefineSource.EEditFlag.OldCopy )
+						if( eFlag == CEnumDefineSource.EEditFlag.Appended ||
+							eFlag == CEnumDefineSource.EEditFlag.Registered || eFlag == CEnumDefineSource.EEditFlag.Registered )
 						{
 							if( IsEnableSendMode(source) )
 							{
@@ -108,8 +108,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V51toV719.Address
 		{
 			CEnumDefineSource.SendModeType eMode = source.WhatIsMySendMode();
 
-			if( eMode == CEnumDefineSource.SendModeType.Telephone ||
-				eMode == CEnumDefineSource.SendModeType.IpAddressFax || eMode == CEnumDefineSource.SendModeType.SipFax )
+			if( eMode == CEnumDefineSource.SendModeType.NotRegistered ||
+				eMode == CEnumDefineSource.SendModeType.IPAddressFax || eMode == CEnumDefineSource.SendModeType.SipFax )
 			{
 				return false;
 			}
@@ -238,7 +238,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V51toV719.Address
 			destFaxSendMode.TxSUB = source.FaxConfiguration.FaxSendMode.TxSUB;
 			destFaxSendMode.TxPWD = source.FaxConfiguration.FaxSendMode.TxPWD;
             // IfaxMode
-            CIfaxMode destIfaxMode = destFaxConfiguration.IfaxMode;
+            CIfaxCapability destIfaxMode = destFaxConfiguration.IfaxMode;
 			// Capability
 			CCapability destCapability = destIfaxMode.Capability;
             destCapability.IfaxCapability = source.FaxConfiguration.IfaxMode.Capability.IfaxCapability;

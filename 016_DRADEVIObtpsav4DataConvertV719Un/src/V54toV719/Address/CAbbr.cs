@@ -65,8 +65,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V54toV719.Address
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
-                    if ((destList[i].EditFlag == DataObjectDest.Device.Common.CEnumDefine.EEditFlag.NEW) ||
-                        (destList[i].EditFlag == DataObjectDest.Device.Common.CEnumDefine.EEditFlag.MOD))
+                    if ((destList[i].EditFlag == DataObjectDest.Device.Common.CEnumDefine.EEditFlag.Appended) ||
+                        (destList[i].EditFlag == DataObjectDest.Device.Common.CEnumDefine.EEditFlag.Modified))
                     {
                         // 配列を拡張して NEW|MOD の配列の index を保存
                         int[] backup = arrEditIndex;
@@ -93,9 +93,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V54toV719.Address
                     {
                         // Source entries with any edit flag other than NON, NEW or MOD are skipped
                         // and use no destination slot.
-                        if ((source.EditFlag == DataObjectSource.Device.Common.CEnumDefine.EEditFlag.NON) ||
-                            (source.EditFlag == DataObjectSource.Device.Common.CEnumDefine.EEditFlag.NEW) ||
-                            (source.EditFlag == DataObjectSource.Device.Common.CEnumDefine.EEditFlag.MOD))
+                        if ((source.EditFlag == DataObjectSource.Device.Common.CEnumDefine.EEditFlag.Registered) ||
+                            (source.EditFlag == DataObjectSource.Device.Common.CEnumDefine.EEditFlag.Appended) ||
+                            (source.EditFlag == DataObjectSource.Device.Common.CEnumDefine.EEditFlag.Modified))
                         {
                             if (IsEnableSendMode(source))
                             {
@@ -125,9 +125,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V54toV719.Address
             DataObjectSource.Device.Common.CEnumDefine.SendModeType ret = source.WhatIsMySendMode();
             switch (ret)
             {
-                case DataObjectSource.Device.Common.CEnumDefine.SendModeType.NONE:
-                case DataObjectSource.Device.Common.CEnumDefine.SendModeType.MAIL:
-                case DataObjectSource.Device.Common.CEnumDefine.SendModeType.IMAGE_SAVE_MAIL_WebDAV:
+                case DataObjectSource.Device.Common.CEnumDefine.SendModeType.None:
+                case DataObjectSource.Device.Common.CEnumDefine.SendModeType.Email:
+                case DataObjectSource.Device.Common.CEnumDefine.SendModeType.WebDav:
                     return false;
 
                 default:

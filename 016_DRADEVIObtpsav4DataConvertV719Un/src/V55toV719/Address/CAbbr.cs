@@ -60,8 +60,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V55toV719.Address
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
-                    if (destList[i].EditFlag == CEnumDefine.EEditFlag.Move ||
-                        destList[i].EditFlag == CEnumDefine.EEditFlag.MoveOver)
+                    if (destList[i].EditFlag == CEnumDefine.EEditFlag.Registered ||
+                        destList[i].EditFlag == CEnumDefine.EEditFlag.Registered)
                         //移動、移動→上書き
                     {
                         //データ番号の記録用配列
@@ -80,9 +80,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V55toV719.Address
                 {
                     foreach (CDateV55 source in sourceList)
                     {
-                        if (source.EditFlag == CEnumV55.EEditFlag.None ||
-                            source.EditFlag == CEnumV55.EEditFlag.Add ||
-                            source.EditFlag == CEnumV55.EEditFlag.AddOver)
+                        if (source.EditFlag == CEnumV55.EEditFlag.Registered ||
+                            source.EditFlag == CEnumV55.EEditFlag.Appended ||
+                            source.EditFlag == CEnumV55.EEditFlag.Appended)
                         {
                             if (IsEnableSendMode(source))
                             {
@@ -110,9 +110,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V55toV719.Address
         {
             CEnumV55.SendModeType sendMode = source.WhatIsMySendMode();
 
-            if (CEnumV55.SendModeType.NONE == sendMode ||
-                CEnumV55.SendModeType.PF_Common == sendMode ||
-                CEnumV55.SendModeType.PF_Status == sendMode)
+            if (CEnumV55.SendModeType.None == sendMode ||
+                CEnumV55.SendModeType.NotRegistered == sendMode ||
+                CEnumV55.SendModeType.NotRegistered == sendMode)
             {
                 return false;
             }

@@ -63,8 +63,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V611toV719.Address
                 {
                     // Only entries flagged normal or pasted count as writable slots; other flags
                     // keep their contents.
-                    if ((DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.eNormal == destList[i].EditFlag) ||
-                        (DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.ePasted == destList[i].EditFlag))
+                    if ((DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered == destList[i].EditFlag) ||
+                        (DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered == destList[i].EditFlag))
                     {
                         // The array grows by one element per hit and keeps the earlier indexes, so
                         // after slots 3 and 7 match it holds {3, 7}.
@@ -88,9 +88,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V611toV719.Address
                     {
                         // Only source entries flagged normal, edit or related are moved; any other
                         // flag skips the entry without using a slot.
-                        if ((DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.eNormal == sourceItem.EditFlag) ||
-                            (DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.eEdit == sourceItem.EditFlag) ||
-                            (DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.eRelated == sourceItem.EditFlag))
+                        if ((DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered == sourceItem.EditFlag) ||
+                            (DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified == sourceItem.EditFlag) ||
+                            (DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered == sourceItem.EditFlag))
                         {
                             if (IsEnableSendMode(sourceItem))
                             {
@@ -125,9 +125,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V611toV719.Address
 
             // IP-address fax, NFC and Bluetooth destinations are not carried into V719; every
             // other send mode is accepted.
-            if ((DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.SendModeType.eIPAddressFax == enemode) ||
-                ((DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.SendModeType.eNfc == enemode) ||
-                (DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.SendModeType.eBluetooth == enemode)))
+            if ((DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.SendModeType.IPAddressFax == enemode) ||
+                ((DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.SendModeType.NotRegistered == enemode) ||
+                (DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.SendModeType.NotRegistered == enemode)))
             {
                 return false;
             }

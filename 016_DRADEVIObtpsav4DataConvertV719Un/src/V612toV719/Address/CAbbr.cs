@@ -58,8 +58,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V612toV719.Address
                 for (int i = intStartIndex; i <= dest.Count - 1; i++)
                 {
                     V719.Device.Common.CEnumDefine.EEditFlag eEditFlag = dest[i].EditFlag;
-                    if (eEditFlag == V719.Device.Common.CEnumDefine.EEditFlag.eADD
-                        || eEditFlag == V719.Device.Common.CEnumDefine.EEditFlag.eFILL)
+                    if (eEditFlag == V719.Device.Common.CEnumDefine.EEditFlag.Appended
+                        || eEditFlag == V719.Device.Common.CEnumDefine.EEditFlag.Registered)
                     {
                         // Grows the index array by one slot per match, keeping earlier indexes;
                         // for example, matches at 3 and 5 give {3} and then {3, 5}.
@@ -83,9 +83,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V612toV719.Address
                         V612.Device.Common.CEnumDefine.EEditFlag sourceEditFlag = source.EditFlag;
                         // Only source items flagged eNONE, eEDIT or eDELETE are moved; other flags
                         // are skipped and do not use up a dest slot.
-                        if (sourceEditFlag == V612.Device.Common.CEnumDefine.EEditFlag.eNONE
-                            || sourceEditFlag == V612.Device.Common.CEnumDefine.EEditFlag.eEDIT
-                            || sourceEditFlag == V612.Device.Common.CEnumDefine.EEditFlag.eDELETE)
+                        if (sourceEditFlag == V612.Device.Common.CEnumDefine.EEditFlag.Registered
+                            || sourceEditFlag == V612.Device.Common.CEnumDefine.EEditFlag.Modified
+                            || sourceEditFlag == V612.Device.Common.CEnumDefine.EEditFlag.Deleted)
                         {
                             if (IsEnableSendMode(source))
                             {
@@ -118,9 +118,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V612toV719.Address
             // other send mode is kept.
             switch (source.WhatIsMySendMode())
             {
-                case V612.Device.Common.CEnumDefine.SendModeType.eBox:
-                case V612.Device.Common.CEnumDefine.SendModeType.eSipFax:
-                case V612.Device.Common.CEnumDefine.SendModeType.eIPFax:
+                case V612.Device.Common.CEnumDefine.SendModeType.Box:
+                case V612.Device.Common.CEnumDefine.SendModeType.SipFax:
+                case V612.Device.Common.CEnumDefine.SendModeType.IPAddressFax:
                     return false;
                 default:
                     return true;

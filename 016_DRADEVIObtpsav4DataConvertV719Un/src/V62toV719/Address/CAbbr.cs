@@ -54,7 +54,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V62toV719.Address
 
                     {
                         DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag _switchVar = destList[intIndex].EditFlag;
-                        if ((_switchVar == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Update) || (_switchVar == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Create))
+                        if ((_switchVar == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified) || (_switchVar == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended))
                         {
                             {
                                 // Grows the index array by one per match, keeping earlier entries;
@@ -81,7 +81,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V62toV719.Address
                             // Delete also counts on the source side, while only Update and Create
                             // count on the destination side, so the two sides are paired purely by
                             // order, not by number or key.
-                            if ((_switchVar2 == DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Update) || (_switchVar2 == DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Create) || (_switchVar2 == DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete))
+                            if ((_switchVar2 == DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified) || (_switchVar2 == DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended) || (_switchVar2 == DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted))
                             {
                                 // Unsupported send modes are skipped before consuming a
                                 // destination slot, keeping the pairing in step with
@@ -115,9 +115,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V62toV719.Address
             DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.SendModeType _type = source.WhatIsMySendMode();
             switch (_type)
             {
-                case DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.SendModeType.INTERNET_FAX:
-                case DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.SendModeType.REMOTE_FAX:
-                case DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.SendModeType.SIP_FAX:
+                case DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.SendModeType.Ifax:
+                case DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.SendModeType.Fax:
+                case DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.SendModeType.SipFax:
                     //非サポート:スキップする
                     {
                         return false;

@@ -53,7 +53,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V63toV719.Address
                 for (var j = intStartIndex; j <= tmpColl.Count - 1; j++)
                 {
                     var tmpEditFlag = tmpColl[j].EditFlag;
-                    if (tmpEditFlag == V719.Common.CEnumDefine.EEditFlag.New || tmpEditFlag == V719.Common.CEnumDefine.EEditFlag.Other)
+                    if (tmpEditFlag == V719.Common.CEnumDefine.EEditFlag.Appended || tmpEditFlag == V719.Common.CEnumDefine.EEditFlag.Registered)
                     {
                         int[] tmpDatas = arrAction;
                         // The array grows by one on each match, copying the previous contents
@@ -74,9 +74,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V63toV719.Address
                         var tmpEditFlag = source.EditFlag;
                         // Only source entries flagged None, New or Edit are carried over; entries
                         // with any other flag neither consume a slot nor count.
-                        if ((tmpEditFlag == V63.Common.CEnumDefine.EEditFlag.None) ||
-                            (tmpEditFlag == V63.Common.CEnumDefine.EEditFlag.New) ||
-                            (tmpEditFlag == V63.Common.CEnumDefine.EEditFlag.Edit))
+                        if ((tmpEditFlag == V63.Common.CEnumDefine.EEditFlag.Registered) ||
+                            (tmpEditFlag == V63.Common.CEnumDefine.EEditFlag.Appended) ||
+                            (tmpEditFlag == V63.Common.CEnumDefine.EEditFlag.Modified))
                         {
                             if (IsEnableSendMode(source) == true)
                             {
@@ -109,7 +109,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V63toV719.Address
             V63.Common.CEnumDefine.SendModeType tmpType = source.WhatIsMySendMode();
             switch (tmpType)
             {
-                case V63.Common.CEnumDefine.SendModeType.Folder:
+                case V63.Common.CEnumDefine.SendModeType.NotRegistered:
                 case V63.Common.CEnumDefine.SendModeType.Box:
                 case V63.Common.CEnumDefine.SendModeType.Fax:
                     return false;

@@ -69,8 +69,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V65toV719.Address
                     // Edit or Delete; these slots are the ones that get overwritten below.
                     switch (destList[i].EditFlag)
                     {
-                        case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Edit:
-                        case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Delete:
+                        case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
+                        case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             // The array grows by one slot per match and the old contents are
                             // copied across, so after three matches at 4, 7 and 9 it holds {4, 7,
                             // 9}.
@@ -97,9 +97,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V65toV719.Address
                         // into the next collected slot in source order.
                         switch (sourceAbbr.EditFlag)
                         {
-                            case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Unchanged:
-                            case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.New:
-                            case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Nothing:
+                            case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 if (IsEnableSendMode(sourceAbbr))
                                 {
                                     // There is no check that intChangeCount stays below
@@ -132,7 +131,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V65toV719.Address
             // later.
             switch (source.WhatIsMySendMode())
             {
-                case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.SendModeType.Group:
+                case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.SendModeType.GroupAbbr:
                 case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.SendModeType.Fax:
                 case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.SendModeType.Ifax:
                     return false;
@@ -334,7 +333,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V65toV719.Address
             // keeps its default value.
             retAbbr.SetDefault(true);
             object transferTarget = retAbbr;
-            DRADEVIO.bt.psa.v4.DataConvertV719.CTransferByReflection.Transfer(source, ref transferTarget, CTransferByReflection.CopyMethod.PropToField);
+            DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.CTransferByReflection.Transfer(source, ref transferTarget, CTransferByReflection.CopyMethod.PropToField);
 
             // Set after the reflection copy so the mapped flag wins over whatever the copy wrote.
             retAbbr.EditFlag = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V65toV719.Common.CCommon.GetEditFlag(source.EditFlag);

@@ -38,7 +38,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V65toV719.Address
             returnProgram.SetDefault(true);
 
             object transferTarget = returnProgram;
-            DRADEVIO.bt.psa.v4.DataConvertV719.CTransferByReflection.Transfer(source, ref transferTarget, CTransferByReflection.CopyMethod.PropToField);
+            DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.CTransferByReflection.Transfer(source, ref transferTarget, CTransferByReflection.CopyMethod.PropToField);
             // Set after the reflection copy so the mapped flag wins over whatever the copy wrote.
             returnProgram.EditFlag = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V65toV719.Common.CCommon.GetEditFlag(source.EditFlag);
 

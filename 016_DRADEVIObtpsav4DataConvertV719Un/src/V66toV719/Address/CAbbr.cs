@@ -10,7 +10,6 @@ using US = DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address;
 using US_P = DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address.Parameter;
 using USAuth = DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth;
 using USDevCommon = DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common;
-using US_PCommon = DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.Parameter;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V66toV719.Address
 {
@@ -66,7 +65,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V66toV719.Address
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
                     tmpEditFlag = destList[i].EditFlag;
-                    if (tmpEditFlag == USDevCommon.CEnumDefine.EEditFlag.Add || tmpEditFlag == USDevCommon.CEnumDefine.EEditFlag.Modify)
+                    if (tmpEditFlag == USDevCommon.CEnumDefine.EEditFlag.Appended || tmpEditFlag == USDevCommon.CEnumDefine.EEditFlag.Modified)
                     {
                         // The slot array grows by one per match and earlier indexes are copied
                         // over. For example, editable entries at 3 and 7 give {3, 7}.
@@ -85,7 +84,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V66toV719.Address
                         DevCommon.CEnumDefine.EEditFlag srcEditFlag = abbr.EditFlag;
                         // Source entries with any other edit flag are skipped and use up no
                         // destination slot.
-                        if (srcEditFlag == DevCommon.CEnumDefine.EEditFlag.NoFlag || srcEditFlag == DevCommon.CEnumDefine.EEditFlag.Add || srcEditFlag == DevCommon.CEnumDefine.EEditFlag.Modify)
+                        if (srcEditFlag == DevCommon.CEnumDefine.EEditFlag.Registered || srcEditFlag == DevCommon.CEnumDefine.EEditFlag.Appended || srcEditFlag == DevCommon.CEnumDefine.EEditFlag.Modified)
                         {
                             // The same send mode filter as CreateCollection, so both paths keep
                             // the same set of entries.
@@ -118,10 +117,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V66toV719.Address
             switch (source.WhatIsMySendMode())
             {
                 // セカン
-                case DevCommon.CEnumDefine.SendModeType.Second:
+                case DevCommon.CEnumDefine.SendModeType.NotRegistered:
                 // FTP（セキュア）
-                case DevCommon.CEnumDefine.SendModeType.FtpSecure:
-                case DevCommon.CEnumDefine.SendModeType.SmbSecure:
+                case DevCommon.CEnumDefine.SendModeType.Ftp:
+                case DevCommon.CEnumDefine.SendModeType.Smb:
                     // ここの短縮アドレスは変換しない
                     return false;
             }

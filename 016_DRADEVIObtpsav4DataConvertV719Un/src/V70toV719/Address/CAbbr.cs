@@ -66,7 +66,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V70toV719.Address
                     // Only destination slots from the start index onward flagged New or Delete can
                     // receive merged data, and they are filled in ascending index order.
                     DataObjectV719.Device.Common.CEnumDefine.EEditFlag editFlag = colDestList[i].EditFlag;
-                    if ((editFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.New) || (editFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Delete))
+                    if ((editFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended) || (editFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Deleted))
                     {
                         // Each resize copies the array, so collecting n slots costs O(n squared);
                         // this is acceptable only for address-book sized lists.
@@ -87,8 +87,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V70toV719.Address
                         // qualifying source entry goes to index 5 and the second to index 8.
                         DataObjectV70.Device.Common.CEnumDefine.EEditFlag editFlag = item.EditFlag;
                         //変更あり：新規変更：既存変更のデータ
-                        if ((editFlag == CEnumDefine.EEditFlag.Comformity) || (editFlag == CEnumDefine.EEditFlag.NoChange) ||
-                            (editFlag == CEnumDefine.EEditFlag.Change))
+                        if ((editFlag == CEnumDefine.EEditFlag.Registered) || (editFlag == CEnumDefine.EEditFlag.Registered) ||
+                            (editFlag == CEnumDefine.EEditFlag.Modified))
                         {
                             //短縮アドレスの編集状況：講演者送信の場合は変換しない
                             if (IsEnableSendMode(item))
@@ -121,9 +121,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V70toV719.Address
             // The same filter is applied by both CreateCollection and MoveCollection, so the two
             // stay consistent about which entries are carried over.
             CEnumDefine.SendModeType sendMode = source.WhatIsMySendMode();
-            if ((sendMode == CEnumDefine.SendModeType.SpeakerSendMode) ||
-                (sendMode == CEnumDefine.SendModeType.ServerFaxMode) ||
-                (sendMode == CEnumDefine.SendModeType.ReferSendMode))
+            if ((sendMode == CEnumDefine.SendModeType.NotRegistered) ||
+                (sendMode == CEnumDefine.SendModeType.Fax) ||
+                (sendMode == CEnumDefine.SendModeType.NotRegistered))
             {
                 //スピーカ送信、サーバFAX送信、機器内参照短縮アドレスの場合はデータ変換を行わない
                 return false;

@@ -67,8 +67,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V716toV719.Address
 
                     // ADDL is accepted on the source side below but not here. Destination slots
                     // are matched on ADD and EDT alone.
-                    if (editFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.ADD
-                        || editFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.EDT
+                    if (editFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended
+                        || editFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered
                         )
                     {
                         // The total number of items being transferred
@@ -95,9 +95,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V716toV719.Address
                     {
                         DataObjectV716.Device.Common.CEnumDefine.EEditFlag editFlag = source.EditFlag;
                         // If it is [Add or Edit], it will execute the transferring process
-                        if (editFlag == DataObjectV716.Device.Common.CEnumDefine.EEditFlag.ADD
-                            || editFlag == DataObjectV716.Device.Common.CEnumDefine.EEditFlag.EDT
-                            || editFlag == DataObjectV716.Device.Common.CEnumDefine.EEditFlag.ADDL
+                        if (editFlag == DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Appended
+                            || editFlag == DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Registered
+                            || editFlag == DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Appended
                             )
                         {
                             //fax extend mode will not transfer to device
@@ -133,9 +133,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V716toV719.Address
             // Invalid data and both extended fax modes count as not sendable. Such entries are
             // dropped by CreateCollection and skipped by MoveCollection.
             DataObjectV716.Device.Common.CEnumDefine.SendModeType mode = source.WhatIsMySendMode();
-            if (mode == DataObjectV716.Device.Common.CEnumDefine.SendModeType.InvalidData ||
-                mode == DataObjectV716.Device.Common.CEnumDefine.SendModeType.ExtendFaxMode ||
-                mode == DataObjectV716.Device.Common.CEnumDefine.SendModeType.ExtendIFaxMode)
+            if (mode == DataObjectV716.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                mode == DataObjectV716.Device.Common.CEnumDefine.SendModeType.Fax ||
+                mode == DataObjectV716.Device.Common.CEnumDefine.SendModeType.Ifax)
             {
                 return false;
             }

@@ -2,11 +2,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV20.Address
 {
     using sCItem = DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address.CAbbr;
     using sCItemCollection = DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address.CAbbrCollection;
-    using sCListItem = DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address.CAbbrList;
 
     using dCItem = DRADEVIO.bt.psa.v2.DataObject.Device.Address.CAbbr;
     using dCItemCollection = DRADEVIO.bt.psa.v2.DataObject.Device.Address.CAbbrCollection;
-    using dCListItem = DRADEVIO.bt.psa.v2.DataObject.Device.Address.CAbbrList;
 
     using dCItemV23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device.Address.CAbbr;
     using dCItemCollectionV23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device.Address.CAbbrCollection;
@@ -15,7 +13,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV20.Address
 
     using V719toV30 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV30.Address;
 
-    using V30toV23 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV23.Address;
+    using V30toV23 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address;
 
     using V23toV20 = DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Address;
 

@@ -14,7 +14,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV20.Admin
 
     using V23toV20 = DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Admin;
 
-    using V30toV23 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV23.Admin;
+    using V30toV23 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin;
 
     using V719toV30 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV30.Admin;
 

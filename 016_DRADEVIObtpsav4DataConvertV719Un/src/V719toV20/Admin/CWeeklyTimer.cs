@@ -2,7 +2,6 @@ using DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV30;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV20.Admin
 {
-    using eDevApp_BeforeAfter = DRADEVIO.bt.psa.v4.DataObjectV719.Device.AdminSetting.Permanent.Parameter.EManualAppBeforeAfter;
 
 
     using sCItem = DRADEVIO.bt.psa.v4.DataObjectV719.Device.AdminSetting.Permanent.CWeeklyTimer;
@@ -22,15 +21,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV20.Admin
 
     using V23toV20 = DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Admin;
 
-    using V30toV23 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV23.Admin;
+    using V30toV23 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin;
 
     using V719toV30 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV30.Admin;
 
     using dCItemV23Parameter = DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.Parameter;
 
-    using eDevApp_BeforeAfterV20 = DRADEVIO.bt.psa.v2.DataObject.Device.AdminSetting.Permanent.Parameter.EManualAppBeforeAfter;
 
-    using eDevApp_BeforeAfterV23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.Parameter.EManualAppBeforeAfter;
 
     using dCItemV30 = DRADEVIO.bt.psa.v3.DataObjectV30.Device.AdminSetting.Permanent.CWeeklyTimer;
     using dCItemTSV30 = DRADEVIO.bt.psa.v3.DataObjectV30.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection;

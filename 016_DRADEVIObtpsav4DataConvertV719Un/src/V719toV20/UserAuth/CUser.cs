@@ -5,7 +5,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV20.UserAuth
     using sCItem = DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.CUserInfo;
     using sCItemCollection = DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.CUserInfoCollection;
     using sSetting = DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.Parameter.CAuthUserSetting;
-    using sPanelSetting = DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.Parameter.CAuthSitePanelSetting;
     using sTCounter = DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.Parameter.CTypeCounter;
     using sTCounterCollection = DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.Parameter.CTypeCounterCollection;
     using sSCounter = DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.Parameter.CSizeCounter;
@@ -30,7 +29,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV20.UserAuth
     using V30_SCounterCollection = DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CSizeCounterCollection;
     using V30_AuthUserSetting = DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CAuthUserSetting;
 
-    using V30toV23 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV23.UserAuth;
+    using V30toV23 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth;
 
     using V23_TCounter = DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CTypeCounter;
     using V23_TCounterCollection = DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CTypeCounterCollection;

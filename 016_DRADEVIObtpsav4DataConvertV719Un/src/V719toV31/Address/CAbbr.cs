@@ -85,8 +85,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV31.Address
                     // indices are gathered in ascending order and filled one by one below.
                     switch (DestCollection[i].EditFlag)
                     {
-                        case CEnumDefine.EEditFlag.Add:
-                        case CEnumDefine.EEditFlag.Modify:
+                        case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified:
                             {
                                 // The index array grows by one per match; after three matches it
                                 // holds three indices, with the earlier ones copied over.
@@ -119,7 +119,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV31.Address
                             // target slots in order; any other flag uses up no slot.
                             case v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Unchanged:
                             case v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Deleted:
-                            case v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Add:
+                            case v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 // 移行可能な送信モードの場合のみ
                                 if (IsEnableSendMode(currentItem))
                                 {
@@ -152,10 +152,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV31.Address
         {
             switch (source.WhatIsMySendMode())
             {
-                case v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.FTP: //『PSW_MENU_FTP_SERVER_SEND』 未対応
-                case v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.IfaxSIP://『PSW_MENU_INTERNET_FAX_SEND』 未対応
-                case v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.IfaxSMTP:
-                case v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.Unknown://『PSW_MENU_UNKNOWN』
+                case v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.Ftp: //『PSW_MENU_FTP_SERVER_SEND』 未対応
+                case v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.Ifax://『PSW_MENU_INTERNET_FAX_SEND』 未対応
+                case v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.NotRegistered://『PSW_MENU_UNKNOWN』
                     {
                         return false;    // 合同開発ヘッダ仕様書参照
                     }

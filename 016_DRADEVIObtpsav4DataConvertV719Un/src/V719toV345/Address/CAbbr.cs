@@ -65,8 +65,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV345.Address
 				{
 					switch (destList[intDestAbbrIndex].EditFlag)
 					{
-						case V345.Common.CEnumDefine.EEditFlag.Delete:
-						case V345.Common.CEnumDefine.EEditFlag.NotSet:
+						case V345.Common.CEnumDefine.EEditFlag.Deleted:
+						case V345.Common.CEnumDefine.EEditFlag.Registered:
 							// The array grows by one on each match, and the earlier positions are
 							// copied across. For example, matches at 3 and 5 give [3,5], and a
 							// third match at 8 gives [3,5,8].
@@ -93,8 +93,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV345.Address
 					// 設定情報種別を判断する
 					switch (source.EditFlag)
 					{
-						case V719.EEditFlag.Update:
-						case V719.EEditFlag.New:
+						case V719.EEditFlag.Modified:
+						case V719.EEditFlag.Appended:
 						case V719.EEditFlag.Unchanged:
 							if (IsEnableSendMode(source))
 							{
@@ -129,9 +129,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV345.Address
 			V719.SendModeType intSendMode = source.WhatIsMySendMode();
 			switch (intSendMode)
 			{
-				case V719.SendModeType.AddressBook:
-				case V719.SendModeType.LocalExFax:
-				case V719.SendModeType.LocalExIfax:
+				case V719.SendModeType.NotRegistered:
+				case V719.SendModeType.Fax:
+				case V719.SendModeType.Ifax:
 					return false;
 				default:
 					return true;

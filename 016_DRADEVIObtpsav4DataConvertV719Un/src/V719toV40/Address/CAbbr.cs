@@ -76,8 +76,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV40.Address
                     // other entry is left untouched.
                     DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag enumEditFlag = destList[intAbbr].EditFlag;
 
-                    if ((enumEditFlag == DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ADD) ||
-                        (enumEditFlag == DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.REPLACE))
+                    if ((enumEditFlag == DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended) ||
+                        (enumEditFlag == DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified))
                     {
                         //配列を１に増やす
                         int[] intPreIndex = intEditIndex;
@@ -108,9 +108,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV40.Address
                         // looks only for ADD and REPLACE.
                         DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag enum_EditFlag_v719 = v719_abbr.EditFlag;
 
-                        if ((enum_EditFlag_v719 == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.ADD) ||
-                           (enum_EditFlag_v719 == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.FIXED) ||
-                           (enum_EditFlag_v719 == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.REPLACE))
+                        if ((enum_EditFlag_v719 == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended) ||
+                           (enum_EditFlag_v719 == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered) ||
+                           (enum_EditFlag_v719 == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified))
                         {
                             // 送信モードが変換可能な場合のみ変換
                             if (IsEnableSendMode(v719_abbr))
@@ -181,9 +181,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV40.Address
             DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType _SendMode;
             _SendMode = source.WhatIsMySendMode();
 
-            if (_SendMode == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.ACCESS ||
-                _SendMode == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.SCAN_TO_PRINT ||
-                _SendMode == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.UNKNOWN)
+            if (_SendMode == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                _SendMode == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                _SendMode == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }

@@ -61,7 +61,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV42.Address
                 for (int index = intStartIndex; index <= lastIndex; index++)
                 {
                     DestEnumDefine.EEditFlag destFlag = target[index].EditFlag;
-                    if (destFlag == DestEnumDefine.EEditFlag.Delete || destFlag == DestEnumDefine.EEditFlag.Blank)
+                    if (destFlag == DestEnumDefine.EEditFlag.Deleted || destFlag == DestEnumDefine.EEditFlag.NotRegistered)
                     {
                         freeIndexList.Add(index);
                     }
@@ -74,9 +74,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV42.Address
                     foreach (DataObject.CAbbr source in sourceList)
                     {
                         SourceEnumDefine.EEditFlag sourceFlag = source.EditFlag;
-                        if (sourceFlag == SourceEnumDefine.EEditFlag.None
-                            || sourceFlag == SourceEnumDefine.EEditFlag.Add
-                            || sourceFlag == SourceEnumDefine.EEditFlag.Update)
+                        if (sourceFlag == SourceEnumDefine.EEditFlag.Registered
+                            || sourceFlag == SourceEnumDefine.EEditFlag.Appended
+                            || sourceFlag == SourceEnumDefine.EEditFlag.Modified)
                         {
                             if (IsEnableSendMode(source) == true)
                             {
@@ -108,8 +108,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV42.Address
 
             if (
                 sendModeType == SourceEnumDefine.SendModeType.Smb // SMB
-                || sendModeType == SourceEnumDefine.SendModeType.EmailReception // メール受信
-                || sendModeType == SourceEnumDefine.SendModeType.Replay // 返信
+                || sendModeType == SourceEnumDefine.SendModeType.Email // メール受信
+                || sendModeType == SourceEnumDefine.SendModeType.NotRegistered // 返信
             )
             {
                 return false;
@@ -302,7 +302,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV42.Address
             // Boxed into an object variable because Transfer takes the destination by reference as
             // object.
             object objectDest = dest;
-            Utility.CTransferByReflection.Transfer(source, ref objectDest, Utility.CTransferByReflection.CopyMethod.FieldToProp);
+            CTransferByReflection.Transfer(source, ref objectDest, CTransferByReflection.CopyMethod.FieldToProp);
 
             // Set after the reflection copy so the converted flag replaces whatever the copy put
             // there.

@@ -31,7 +31,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV42.Address
             dest.SetDefault(true);
 
             object objectDest = dest;
-            Utility.CTransferByReflection.Transfer(source, ref objectDest, Utility.CTransferByReflection.CopyMethod.FieldToProp);
+            CTransferByReflection.Transfer(source, ref objectDest, CTransferByReflection.CopyMethod.FieldToProp);
 
             // Set after the copy so the converted flag replaces anything the copy set.
             dest.EditFlag = Common.CCommon.GetEditFlag(source.EditFlag);

@@ -72,7 +72,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV50.Address
             for (int i = intStartIndex; i <= destList.Count - 1; i++)
             {
                 DataObjectV50.Device.Common.CEnumDefine.EEditFlag _EditFlag = destList[i].EditFlag;
-                if (_EditFlag == CEnumDefineV50.EEditFlag.Insert || _EditFlag == CEnumDefineV50.EEditFlag.Modified)
+                if (_EditFlag == CEnumDefineV50.EEditFlag.Appended || _EditFlag == CEnumDefineV50.EEditFlag.Modified)
                 {
                     // The array grows by one slot per match. Example: matches at 2 and 5 leave it
                     // as {2, 5} with ModifiedCount 2.
@@ -93,9 +93,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV50.Address
                 // and Delete entries refill the collected dest slots.
                 switch (sourceItem.EditFlag)
                 {
-                    case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.None:
-                    case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.View:
-                    case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Delete:
+                    case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered:
+                    case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Deleted:
                         // _SendMode(送信モード)　は「Device：透過Box送信」「 IP-FAX、SIP-FAX」のみではない
                         if (IsEnableSendMode(sourceItem))
                         {
@@ -126,9 +125,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV50.Address
             DataObjectV719.Device.Common.CEnumDefine.SendModeType sendModeType = source.WhatIsMySendMode();
             switch (sendModeType)
             {
-                case DataObjectV719.Device.Common.CEnumDefine.SendModeType.Sm_Device_Bypass_Box:
-                case DataObjectV719.Device.Common.CEnumDefine.SendModeType.Sm_FAX_IPAddressFAX:
-                case DataObjectV719.Device.Common.CEnumDefine.SendModeType.Sm_FAX_SipFAX:
+                case DataObjectV719.Device.Common.CEnumDefine.SendModeType.Box:
+                case DataObjectV719.Device.Common.CEnumDefine.SendModeType.IPAddressFax:
+                case DataObjectV719.Device.Common.CEnumDefine.SendModeType.SipFax:
                     // 送信できない宛先だった
                     return false;
             }

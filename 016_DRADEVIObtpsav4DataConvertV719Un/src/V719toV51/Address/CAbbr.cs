@@ -70,8 +70,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV51.Address
                 {
                     switch (destLimitStart[i].EditFlag)
                     {
-                    case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add:
-                    case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Del:
+                    case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended:
+                    case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted:
                         // The array grows by one element for each match, so a scan that finds n
                         // slots resizes n times.
                         Array.Resize(ref datum, datumCount + 1);
@@ -90,9 +90,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV51.Address
                         // other flag is skipped and uses no destination slot.
                         switch (item.EditFlag)
                         {
-                        case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Same:
-                        case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Edit:
-                        case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Blank:
+                        case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered:
+                        case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
+                        case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.NotRegistered:
                             if (IsEnableSendMode(item))
                             {
                                 // The k-th accepted source entry overwrites the k-th Add or Del
@@ -128,9 +128,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV51.Address
             {
             //====================
             //作成しない。
-            case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.NetWareFax:
-            case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.LAN_Fax:
-            case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.WebDAV:
+            case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.Fax:
+            case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.WebDav:
                 return false;
             //====================
             default:
@@ -247,23 +246,23 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV51.Address
             setM.Model = source.FaxConfiguration.NetworkFaxMode.Model;
 
             //ファックス共通情報
-            DRADEVIO.bt.psa.v4.DataObjectV51.Device.Address.Parameter.CFaxCommonMode setC = setF.FaxCommonMode;
-            setC.FaxCapability = source.FaxConfiguration.FaxCommonMode.FaxCapability;
+            DRADEVIO.bt.psa.v4.DataObjectV51.Device.Address.Parameter.CFaxCommonMode setFC = setF.FaxCommonMode;
+            setFC.FaxCapability = source.FaxConfiguration.FaxCommonMode.FaxCapability;
             {
-                DRADEVIO.bt.psa.v4.DataObjectV51.Device.Address.Parameter.CCommLine setM2 = setC.CommLine;
+                DRADEVIO.bt.psa.v4.DataObjectV51.Device.Address.Parameter.CCommLine setM2 = setFC.CommLine;
                 setM2.IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo;
                 setM2.Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line;
             }
-            setC.IsOverseas = source.FaxConfiguration.FaxCommonMode.IsOverseas;
-            setC.IsEcmOFF = source.FaxConfiguration.FaxCommonMode.IsEcmOFF;
-            setC.IsV34ModemOFF = source.FaxConfiguration.FaxCommonMode.IsV34ModemOFF;
+            setFC.IsOverseas = source.FaxConfiguration.FaxCommonMode.IsOverseas;
+            setFC.IsEcmOFF = source.FaxConfiguration.FaxCommonMode.IsEcmOFF;
+            setFC.IsV34ModemOFF = source.FaxConfiguration.FaxCommonMode.IsV34ModemOFF;
             {
-                DRADEVIO.bt.psa.v4.DataObjectV51.Device.Address.Parameter.CInOutSide setM2 = setC.InOutSide;
+                DRADEVIO.bt.psa.v4.DataObjectV51.Device.Address.Parameter.CInOutSide setM2 = setFC.InOutSide;
                 setM2.Enable = source.FaxConfiguration.FaxCommonMode.InOutSide.Enable;
                 setM2.Side = source.FaxConfiguration.FaxCommonMode.InOutSide.Side;
             }
-            setC.NumberOfOriginal = source.FaxConfiguration.FaxCommonMode.NumberOfOriginal;
-            setC.IsCheck = source.FaxConfiguration.FaxCommonMode.IsCheck;
+            setFC.NumberOfOriginal = source.FaxConfiguration.FaxCommonMode.NumberOfOriginal;
+            setFC.IsCheck = source.FaxConfiguration.FaxCommonMode.IsCheck;
 
             //ファックス送信モード情報
             DRADEVIO.bt.psa.v4.DataObjectV51.Device.Address.Parameter.CFaxSendMode setS2 = setF.FaxSendMode;
@@ -285,7 +284,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV51.Address
             setS2.TxPWD = source.FaxConfiguration.FaxSendMode.TxPWD;
 
             //ネットワークファックスモード情報
-            DRADEVIO.bt.psa.v4.DataObjectV51.Device.Address.Parameter.CIfaxMode setI = setF.IfaxMode;
+            DRADEVIO.bt.psa.v4.DataObjectV51.Device.Address.Parameter.CIfaxCapability setI = setF.IfaxMode;
             {
                 DRADEVIO.bt.psa.v4.DataObjectV51.Device.Address.Parameter.CCapability setC2 = setI.Capability;
                 setC2.IfaxCapability = source.FaxConfiguration.IfaxMode.Capability.IfaxCapability;

@@ -105,8 +105,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV511s.Address
                 for (int i = intStartIndex; i <= (_destList.Count - 1); i++)
                 {
                     // 移動先として使用できる場合
-                    if (_destList[i].EditFlag == V511sEditFlag.Delete ||
-                        _destList[i].EditFlag == V511sEditFlag.Empty)
+                    if (_destList[i].EditFlag == V511sEditFlag.Deleted ||
+                        _destList[i].EditFlag == V511sEditFlag.NotRegistered)
                     {
                         // その該当位置を更新する位置として記憶
                         Array.Resize(ref moveIndex, cntMove + 1);
@@ -130,9 +130,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV511s.Address
                     foreach (V719Abbr source in sourceList)
                     {
                         // 今回の作成対象の場合
-                        if (source.EditFlag == V719EditFlag.Update ||
-                            source.EditFlag == V719EditFlag.New ||
-                            source.EditFlag == V719EditFlag.Normal)
+                        if (source.EditFlag == V719EditFlag.Modified ||
+                            source.EditFlag == V719EditFlag.Appended ||
+                            source.EditFlag == V719EditFlag.Registered)
                         {
 
                             // A skipped send mode uses no slot, so the next valid entry takes the

@@ -88,7 +88,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV512s.Address
 
 					// Only entries marked Update or Add in the destination can be overwritten;
 					// their positions are collected in ascending order.
-					if ((theEditFlag == CEnumDefine.EEditFlag.Update) || (theEditFlag == CEnumDefine.EEditFlag.Add))
+					if ((theEditFlag == CEnumDefine.EEditFlag.Modified) || (theEditFlag == CEnumDefine.EEditFlag.Appended))
 					{
 						// Increases the array of changed information indexes, and appends the index value.
 						// 変更された情報の索引の配列の要素数を増やして、最後に情報の在る索引を増やします。
@@ -116,7 +116,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV512s.Address
 
 						// The flag test uses the source item's own edit flag, which is a separate
 						// set from the destination's Update and Add check.
-						if ((theEditFlag == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.None) || (theEditFlag == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Delete) || (theEditFlag == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Add))
+						if ((theEditFlag == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered) || (theEditFlag == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Deleted) || (theEditFlag == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended))
 						{
 							if (CAbbr.IsEnableSendMode(sourceItem) == false)
 							{
@@ -153,17 +153,17 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV512s.Address
 			// NetFaxは未サポート短縮のため、変換対象外とする
 			DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType theSendMode = source.WhatIsMySendMode();
 			// NetFax entries are excluded from conversion.
-			if (theSendMode == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.NetFax)
+			if (theSendMode == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.Fax)
 			{
 				return false;
 			}
 
 			// The address list of the client is initial contents in the main unit from the first. 
 			// クライアントのアドレス帳は、本体に元々ある初期状態のコンテンツです。
-			if ((theSendMode == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.Client1) ||
-				(theSendMode == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.Client2) ||
-				(theSendMode == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.Client3) ||
-				(theSendMode == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.Client4))
+			if ((theSendMode == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.NotRegistered) ||
+				(theSendMode == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.NotRegistered) ||
+				(theSendMode == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.NotRegistered) ||
+				(theSendMode == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.NotRegistered))
 			{
 				// Client1 to Client4 entries are left out because the unit already has those
 				// address lists in its initial contents.

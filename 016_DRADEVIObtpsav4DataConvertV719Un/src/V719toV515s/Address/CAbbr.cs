@@ -60,7 +60,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV515s.Address
             for (int i = intStartIndex; i < destList.Count; i++)
             {
                 DataObjectV515s.Device.Common.CEnumDefine.EEditFlag flg = destList[i].EditFlag;
-                if (flg == DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.none || flg == DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.deleted)
+                if (flg == DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Registered || flg == DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Deleted)
                 {
                     int[] intTmp = intNoDataIndexArray;
                     // The array grows by one per free slot, copying the old contents each time;
@@ -86,9 +86,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV515s.Address
                     DataObjectV719.Device.Common.CEnumDefine.EEditFlag flg = source.EditFlag;
                     // Only added, edited or unchanged source entries are moved; entries with any
                     // other flag are skipped.
-                    if (flg == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.added ||
-                        flg == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.edited ||
-                        flg == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.unchanged)
+                    if (flg == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended ||
+                        flg == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified ||
+                        flg == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered)
                     {
                         if (IsEnableSendMode(source))
                         {
@@ -122,11 +122,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV515s.Address
             // other mode is accepted.
             DataObjectV719.Device.Common.CEnumDefine.SendModeType sendMode = 
                                                             source.WhatIsMySendMode();
-            if( sendMode == DataObjectV719.Device.Common.CEnumDefine.SendModeType.Other ||
-                sendMode == DataObjectV719.Device.Common.CEnumDefine.SendModeType.SendModeSipFax ||
-                sendMode == DataObjectV719.Device.Common.CEnumDefine.SendModeType.SendModeWebDAV ||
-                sendMode == DataObjectV719.Device.Common.CEnumDefine.SendModeType.SendModeNpos ||
-                sendMode == DataObjectV719.Device.Common.CEnumDefine.SendModeType.SendModeDpws )
+            if( sendMode == DataObjectV719.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                sendMode == DataObjectV719.Device.Common.CEnumDefine.SendModeType.SipFax ||
+                sendMode == DataObjectV719.Device.Common.CEnumDefine.SendModeType.WebDav ||
+                sendMode == DataObjectV719.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                sendMode == DataObjectV719.Device.Common.CEnumDefine.SendModeType.NotRegistered )
             {
                 return false;
             }

@@ -1,4 +1,3 @@
-using CTreskyTransferByReflection;
 using System;
 using System.Text;
 
@@ -65,8 +64,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV53.Address
                     _V53.Device.Common.CEnumDefine.EEditFlag flag = destList[i].EditFlag;
                     // Only slots marked as added count as free targets; entries carrying any other
                     // flag are never overwritten.
-                    if (flag == _V53.Device.Common.CEnumDefine.EEditFlag.ADD ||
-                        flag == _V53.Device.Common.CEnumDefine.EEditFlag.ADDEDIT)
+                    if (flag == _V53.Device.Common.CEnumDefine.EEditFlag.Appended ||
+                        flag == _V53.Device.Common.CEnumDefine.EEditFlag.Appended)
                     {
                         // 5.3では新規追加のみ
                         Array.Resize(ref intIndexAdd, intCountAdd + 1);
@@ -88,9 +87,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV53.Address
                         {
                             // Entries whose flag is not listed here are skipped and use up no
                             // slot.
-                            case _V719.Device.Common.CEnumDefine.EEditFlag.NOEDIT:
-                            case _V719.Device.Common.CEnumDefine.EEditFlag.EDIT:
-                            case _V719.Device.Common.CEnumDefine.EEditFlag.ADDEDIT:
+                            case _V719.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case _V719.Device.Common.CEnumDefine.EEditFlag.Modified:
+                            case _V719.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 // The number of qualifying source entries must not exceed
                                 // intCountAdd; there is no bound check, so one extra entry indexes
                                 // past intIndexAdd and throws.
@@ -128,9 +127,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV53.Address
 
             // These three modes are the ones treated as unsupported by the target format; every
             // other mode, including values not listed, passes.
-            if (mode == _V719.Device.Common.CEnumDefine.SendModeType.INTERNET_FAX
-             || mode == _V719.Device.Common.CEnumDefine.SendModeType.IP_ADDRESS_FAX
-             || mode == _V719.Device.Common.CEnumDefine.SendModeType.SIP_FAX)
+            if (mode == _V719.Device.Common.CEnumDefine.SendModeType.Ifax
+             || mode == _V719.Device.Common.CEnumDefine.SendModeType.IPAddressFax
+             || mode == _V719.Device.Common.CEnumDefine.SendModeType.SipFax)
             {
                 return false;
             }

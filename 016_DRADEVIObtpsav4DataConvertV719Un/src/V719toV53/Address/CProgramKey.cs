@@ -1,4 +1,3 @@
-using CTreskyTransferByReflection;
 using System;
 using System.Text;
 

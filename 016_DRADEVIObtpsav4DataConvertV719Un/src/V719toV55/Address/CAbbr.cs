@@ -61,7 +61,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV55.Address
                 {
                     V55Common.CEnumDefine.EEditFlag flag = list[index].EditFlag;
 
-                    if (flag == V55Common.CEnumDefine.EEditFlag.Modified || flag == V55Common.CEnumDefine.EEditFlag.Delete)
+                    if (flag == V55Common.CEnumDefine.EEditFlag.Modified || flag == V55Common.CEnumDefine.EEditFlag.Deleted)
                     {
                         int[] _buf = editingTarget;
                         // Each growth copies the old indexes into an array one longer. For
@@ -81,8 +81,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV55.Address
                     {
                         V719Common.CEnumDefine.EEditFlag flag = item.EditFlag;
 
-                        if (flag == V719Common.CEnumDefine.EEditFlag.Create ||
-                            flag == V719Common.CEnumDefine.EEditFlag.Delete ||
+                        if (flag == V719Common.CEnumDefine.EEditFlag.Appended ||
+                            flag == V719Common.CEnumDefine.EEditFlag.Deleted ||
                             flag == V719Common.CEnumDefine.EEditFlag.Modified)
                         {
                             // The same send-mode filter as CreateCollection keeps this pairing in
@@ -121,9 +121,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV55.Address
             V719Common.CEnumDefine.SendModeType type = source.WhatIsMySendMode();
             switch (type)
             {
-                case V719Common.CEnumDefine.SendModeType.FAX2G:     // FAX引き継ぎなしは取り込まない
-                case V719Common.CEnumDefine.SendModeType.SipFax_ToDirectFax:
-                case V719Common.CEnumDefine.SendModeType.SipFax_ToIpAddressFax:
+                case V719Common.CEnumDefine.SendModeType.Fax:     // FAX引き継ぎなしは取り込まない
+                case V719Common.CEnumDefine.SendModeType.SipFax:
                     _result = false;
                     break;
                 default:
@@ -272,7 +271,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV55.Address
             #endregion
 
             #region Smimeのコピー
-            V55Entity.Parameter.CSMIME convsmime = addrinfo.SmimeSetting;
+            V55Entity.Parameter.CSMimeSetting convsmime = addrinfo.SmimeSetting;
 
             convsmime.AddressNo = source.SendConfiguration.AddressInfo.SmimeSetting.AddressNo;
             convsmime.AddressType = source.SendConfiguration.AddressInfo.SmimeSetting.AddressType;

@@ -70,8 +70,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV60.Address
                     // Only slots flagged DEL or NEW are reused. Slots with any other flag keep
                     // their data. For example, with Count 5, start 1 and DEL/NEW at indexes 2 and
                     // 4, oldlist becomes {2, 4}.
-                    if (dest[anItemIndex].EditFlag == DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.DEL 
-                        || dest[anItemIndex].EditFlag == DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.NEW)
+                    if (dest[anItemIndex].EditFlag == DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted 
+                        || dest[anItemIndex].EditFlag == DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended)
                     {
                         Array.Resize(ref oldlist, editrec + 1);
                         oldlist[editrec] = anItemIndex;
@@ -90,9 +90,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV60.Address
 
                             // Only source entries flagged NIL, ADD or UPD fill slots. All other
                             // flags are passed over without using up a slot.
-                            case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.NIL: // 0
-                            case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.ADD: // 1    // ilÌêÍv
-                            case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.UPD: // 3
+                            case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered: // 0
+                            case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended: // 1    // ilÌêÍv
+                            case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified: // 3
 
                                 // [hÌÝßèÉæèO·éÎÌðÏV
                                 if (! IsEnableSendMode(sourceList[anItemIndex]))
@@ -133,9 +133,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV60.Address
             // These three send modes decide whether an entry is carried over. Every other mode
             // passes.
             DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType sendMode = source.WhatIsMySendMode();
-            if (sendMode == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.Ldap
-                || sendMode == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.Rdsh
-                || sendMode == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.SmbFile)
+            if (sendMode == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.NotRegistered
+                || sendMode == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.NotRegistered
+                || sendMode == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.Smb)
             {
                 return false;
             }

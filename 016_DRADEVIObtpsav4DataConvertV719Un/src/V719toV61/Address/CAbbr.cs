@@ -61,8 +61,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV61.Address
                     // source goes into the first added slot.
                     switch (wkAbbr[intIdx].EditFlag)
                     {
-                        case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add:
-                        case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.AddForce:
+                        case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended:
                             // The array grows by one for each hit, so for example three added
                             // entries at indices 5, 7 and 9 give intAddIdx = {5, 7, 9}.
                             Array.Resize(ref intAddIdx, intAddCnt + 1);
@@ -80,9 +79,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV61.Address
                     {
                         switch (source.EditFlag)
                         {
-                            case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Unknown:
-                            case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.None:
-                            case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Update:
+                            case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 if (IsEnableSendMode(source))
                                 {
                                     //V61に変換
@@ -121,9 +119,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV61.Address
             // every other send mode, including ones added later, counts as convertible.
             switch (source.WhatIsMySendMode())
             {
-                case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.Hidden:
-                case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.ScanAssistSetting:
-                case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.ScanAssistPrintServer:
+                case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.NotRegistered:
                     return false;
                 default:
                     return true;

@@ -70,7 +70,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV611.Address
                 for (int ii = intStartIndex; ii <= destList.Count - 1; ii++)
                 {
                     COMMONv61.CEnumDefine.EEditFlag eFlag = destList[ii].EditFlag;
-                    if (eFlag == COMMONv61.CEnumDefine.EEditFlag.Update || eFlag == COMMONv61.CEnumDefine.EEditFlag.Delete)
+                    if (eFlag == COMMONv61.CEnumDefine.EEditFlag.Modified || eFlag == COMMONv61.CEnumDefine.EEditFlag.Deleted)
                     {
                         // The array grows by one for each flagged slot, copying the old contents
                         // across. Example: flagged slots at 3 and 7 give { 3 }, then { 3, 7 }.
@@ -94,8 +94,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV611.Address
                     // Only source entries marked NoChange, New or Update are written, and only if
                     // their send mode is convertible; all other entries are passed over without
                     // using up a slot.
-                    if (sourceFlag == COMMONv71.CEnumDefine.EEditFlag.NoChange || sourceFlag == COMMONv71.CEnumDefine.EEditFlag.New
-                        || sourceFlag == COMMONv71.CEnumDefine.EEditFlag.Update)
+                    if (sourceFlag == COMMONv71.CEnumDefine.EEditFlag.Registered || sourceFlag == COMMONv71.CEnumDefine.EEditFlag.Appended
+                        || sourceFlag == COMMONv71.CEnumDefine.EEditFlag.Modified)
                     {
                         if (IsEnableSendMode(abbr))
                         {
@@ -127,8 +127,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV611.Address
 
             // Ifax、不明、Unsetの設定は取込禁止処理
             if (type == COMMONv71.CEnumDefine.SendModeType.Ifax
-                || type == COMMONv71.CEnumDefine.SendModeType.Unknown
-                || type == COMMONv71.CEnumDefine.SendModeType.Unset)
+                || type == COMMONv71.CEnumDefine.SendModeType.NotRegistered
+                || type == COMMONv71.CEnumDefine.SendModeType.None)
             {
                 // Entries rejected here are skipped by both CreateCollection and MoveCollection.
                 return false;
@@ -237,7 +237,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV611.Address
             // GroupAbbrNo
             dest_AddressInfo.GroupAbbrNo = source.SendConfiguration.AddressInfo.GroupAbbrNo;
             // Smime設定(Parameter.CSmimeInfo)
-            ABBRv61.Parameter.CSmimeInfo dest_SmimeSetting = dest_AddressInfo.SmimeSetting;
+            ABBRv61.Parameter.CSMimeSetting dest_SmimeSetting = dest_AddressInfo.SmimeSetting;
             dest_SmimeSetting.AddressNo = source.SendConfiguration.AddressInfo.SmimeSetting.AddressNo;
             dest_SmimeSetting.AddressType = source.SendConfiguration.AddressInfo.SmimeSetting.AddressType;
             dest_SmimeSetting.CertSize = source.SendConfiguration.AddressInfo.SmimeSetting.CertSize;

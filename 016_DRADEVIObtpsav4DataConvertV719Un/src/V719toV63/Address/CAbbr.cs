@@ -53,8 +53,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV63.Address
                     // untouched.
                     switch (desList[i].EditFlag)
                     {
-                        case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.INSERT:
-                        case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.UPDATE:
+                        case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified:
                             Array.Resize(ref updFlagCount, updFlagCnt + 1);
                             updFlagCount[updFlagCnt] = i;
                             updFlagCnt = updFlagCnt + 1;
@@ -71,9 +71,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV63.Address
                         // INSERT and UPDATE entries in the source are skipped here.
                         switch (source.EditFlag)
                         {
-                            case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.NULL:
-                            case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.NOCHANGE:
-                            case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.DELETE:
+                            case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 // Entries with a send mode the older model cannot take use up no
                                 // slot, so cnt only counts written entries.
                                 if (IsEnableSendMode(source))
@@ -103,7 +102,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV63.Address
         static bool IsEnableSendMode(DataObjectV719.Device.Address.CAbbr source)
         {
             CEnumDefine.SendModeType sendType = source.WhatIsMySendMode();
-            return !(sendType == CEnumDefine.SendModeType.APP_NFC || sendType == CEnumDefine.SendModeType.REMOTE_KEY || sendType == CEnumDefine.SendModeType.ID);
+            return !(sendType == CEnumDefine.SendModeType.NotRegistered || sendType == CEnumDefine.SendModeType.NotRegistered || sendType == CEnumDefine.SendModeType.NotRegistered);
         }
 
         /// <summary>

@@ -59,7 +59,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV65.Address
                     // Only destination slots marked Edited or Deleted are counted as free for
                     // reuse. Entries marked None or New keep their place.
                     if (destList[intItem].EditFlag ==
-                        DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Edited ||
+                        DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified ||
                         destList[intItem].EditFlag ==
                         DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted)
                     {
@@ -84,11 +84,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV65.Address
                         // Only source entries flagged None, New or Print are written into the free
                         // slots. Each one uses the next free slot in order, so the first match
                         // goes to wkIndex[0], the next to wkIndex[1], and so on.
-                        if (item.EditFlag == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.None
+                        if (item.EditFlag == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered
                             || item.EditFlag ==
-                            DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.New
+                            DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended
                             || item.EditFlag ==
-                            DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Print)
+                            DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered)
                         {
                             // Fax-type entries are skipped here as well, so they take up no slot
                             // and do not advance intRetConvert.
@@ -129,9 +129,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV65.Address
                 source.WhatIsMySendMode();
             if (sendMode == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.Fax
                 || sendMode ==
-                DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.InternetFax
+                DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.Ifax
                 || sendMode ==
-                DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.InternetFaxSip)
+                DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.SendModeType.Ifax)
             {
                 return false;
             }
@@ -379,7 +379,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV65.Address
 
             // The certificate bytes and their size are copied as two separate values and are not
             // checked against each other.
-            DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address.Parameter.CSmimeSetting destSmimeSetting =
+            DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address.Parameter.CSMimeSetting destSmimeSetting =
                 destAddressInfo.SmimeSetting;
 
             // AddressNo

@@ -66,8 +66,8 @@ public static DataObject666SP.CAbbrCollection CreateCollection(DataObject719.CAb
                 // these slots are overwritten, all other items stay untouched.
                 for (int j = intStartIndex; j <= (iAbbrCreateDest.Count -1); j++)
                 {
-                    if (iAbbrCreateDest[j].EditFlag == CEnumDefine.EEditFlag.New ||
-                        iAbbrCreateDest[j].EditFlag == CEnumDefine.EEditFlag.Edit)
+                    if (iAbbrCreateDest[j].EditFlag == CEnumDefine.EEditFlag.Appended ||
+                        iAbbrCreateDest[j].EditFlag == CEnumDefine.EEditFlag.Modified)
                     {
                         // Grows the index array by one element per match, copying the earlier
                         // indexes across; for three matches at positions 2, 4 and 7 the array ends
@@ -93,9 +93,9 @@ public static DataObject666SP.CAbbrCollection CreateCollection(DataObject719.CAb
                     {
                         // Source items flagged anything other than New, Edit or None are skipped
                         // and use up no slot.
-                        if (source.EditFlag == DataObject719Common.CEnumDefine.EEditFlag.New ||
-                            source.EditFlag == DataObject719Common.CEnumDefine.EEditFlag.Edit ||
-                            source.EditFlag == DataObject719Common.CEnumDefine.EEditFlag.None)
+                        if (source.EditFlag == DataObject719Common.CEnumDefine.EEditFlag.Appended ||
+                            source.EditFlag == DataObject719Common.CEnumDefine.EEditFlag.Modified ||
+                            source.EditFlag == DataObject719Common.CEnumDefine.EEditFlag.Registered)
                         {
                             // The same send-mode filter as CreateCollection keeps the two paths
                             // consistent about which entries reach the older model.
@@ -132,9 +132,8 @@ public static DataObject666SP.CAbbrCollection CreateCollection(DataObject719.CAb
             // mode, including ones added later to the enum, is accepted.
             switch(source.WhatIsMySendMode())
             {
-                case DataObject719Common.CEnumDefine.SendModeType.BORDER_BOX:
-                case DataObject719Common.CEnumDefine.SendModeType.MOVIE_CONTROLER:
-                case DataObject719Common.CEnumDefine.SendModeType.MOVIE_SERVER:
+                case DataObject719Common.CEnumDefine.SendModeType.Box:
+                case DataObject719Common.CEnumDefine.SendModeType.NotRegistered:
                     return false;
                 default:
                     return true;

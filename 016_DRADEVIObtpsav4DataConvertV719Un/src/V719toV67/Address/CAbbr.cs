@@ -1,8 +1,6 @@
 using System;
 using System.Linq;
 
-using KmBizLogic;
-using KmCommon;
 
 using DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address;
 using DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.Parameter;
@@ -80,8 +78,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV67.Address
                     // sources go to 3, 5 and 6.
                     switch (destAbbrList[i].EditFlag)
                     {
-                        case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Edit:
-                        case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete:  //変更destListの配列を作成するスキップしたデータをはじく
+                        case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified:
+                        case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted:  //変更destListの配列を作成するスキップしたデータをはじく
 
                             // The index array grows by one per match, copying the old contents, so
                             // after k matches it holds exactly k indexes.
@@ -109,9 +107,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV67.Address
                         {
                             // Entries with any other edit flag are skipped and do not consume a
                             // destination slot.
-                            case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.NothingEdit:  //アドレス帳に影響しないデータをはじく
-                            case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Add:
-                            case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Edit:
+                            case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered:  //アドレス帳に影響しないデータをはじく
+                            case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 //送信モードが「レガシー」、「PCFax」の場合はスキップ
                                 if (IsEnableSendMode(sourceData))
                                 {
@@ -144,8 +142,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV67.Address
             switch (source.WhatIsMySendMode())
             {
                 case DataObjectV719.Device.Common.CEnumDefine.SendModeType.NotRegistered:
-                case DataObjectV719.Device.Common.CEnumDefine.SendModeType.PcFax:
-                case DataObjectV719.Device.Common.CEnumDefine.SendModeType.Legacy:
+                case DataObjectV719.Device.Common.CEnumDefine.SendModeType.Fax:
                     return false;
             }
             return true;

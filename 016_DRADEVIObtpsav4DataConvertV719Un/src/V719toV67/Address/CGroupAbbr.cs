@@ -1,8 +1,6 @@
 using System;
 
 
-using KmBizLogic;
-using KmCommon;
 
 using DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address;
 using DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.Parameter;

@@ -2,7 +2,6 @@ using System;
 
 
 
-using KmBizLogic;
 
 using DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address;
 using DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.Parameter;

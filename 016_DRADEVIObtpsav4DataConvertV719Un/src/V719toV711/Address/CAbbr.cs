@@ -69,7 +69,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV711.Address
                 for (tempInt = intStartIndex; tempInt <= destList.Count - 1; tempInt++)
                 {
                     V711Common.CEnumDefine.EEditFlag edtFlg = destList[tempInt].EditFlag;
-                    if (edtFlg == V711Common.CEnumDefine.EEditFlag.Add || edtFlg == V711Common.CEnumDefine.EEditFlag.Edit)
+                    if (edtFlg == V711Common.CEnumDefine.EEditFlag.Appended || edtFlg == V711Common.CEnumDefine.EEditFlag.Modified)
                     {
                         //配信先可以のAbbrCollectionでEditの行数をカウントする
                         int[] iarrstTemp = arrstNotEnableDestinationEditIndex;
@@ -94,7 +94,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV711.Address
                         V719Common.CEnumDefine.EEditFlag edtFlg = item.EditFlag;
                         // Only source items flagged None, Delete or Fix are eligible. Source items
                         // flagged Add or Edit are never placed into a slot.
-                        if (edtFlg == V719Common.CEnumDefine.EEditFlag.None || edtFlg == V719Common.CEnumDefine.EEditFlag.Delete || edtFlg == V719Common.CEnumDefine.EEditFlag.Fix)
+                        if (edtFlg == V719Common.CEnumDefine.EEditFlag.Registered || edtFlg == V719Common.CEnumDefine.EEditFlag.Deleted || edtFlg == V719Common.CEnumDefine.EEditFlag.Registered)
                         {
                             if (IsEnableSendMode(item))
                             {
@@ -128,7 +128,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV711.Address
             // three modes reject the item.
             V719Common.CEnumDefine.SendModeType send_mode = source.WhatIsMySendMode();
             //NoDestinationまたはInvalidDestinationTypeならばFALSEを返します
-            if ((send_mode == V719Common.CEnumDefine.SendModeType.NoDestination) || (send_mode == V719Common.CEnumDefine.SendModeType.InvalidDestinationType) || (send_mode == V719Common.CEnumDefine.SendModeType.Unknown))
+            if ((send_mode == V719Common.CEnumDefine.SendModeType.None) || (send_mode == V719Common.CEnumDefine.SendModeType.NotRegistered) || (send_mode == V719Common.CEnumDefine.SendModeType.NotRegistered))
             {
                 return false;
             }

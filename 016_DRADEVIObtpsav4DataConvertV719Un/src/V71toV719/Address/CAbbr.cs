@@ -2,7 +2,6 @@ using System;
 using System.Linq;
 using DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address;
 using DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address.Parameter;
-using DRADEVIO.bt.psa.v2.CommonUtility.TransCheck;
 using DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V71toV719.Address
@@ -68,8 +67,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V71toV719.Address
                     DataObjectV719.Device.Common.CEnumDefine.EEditFlag eEditFlag = destList[i].EditFlag;
                     switch (eEditFlag)
                     {
-                        case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.New:
-                        case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Change:
+                        case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
                             {
                                 int[] ints = intTargetIndex;
                                 // The array grows by one slot for each match, copying the earlier
@@ -96,8 +95,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V71toV719.Address
                             // Source entries flagged NoChange, New or Change are written in;
                             // entries with any other flag are skipped and use up no target slot.
                             case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NoChange:
-                            case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.New:
-                            case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Change:
+                            case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 if (IsEnableSendMode(source))
                                 {
                                     // intChangeCount picks the next target slot. If more source
@@ -129,9 +128,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V71toV719.Address
                 DataObjectV71.Device.Common.CEnumDefine.SendModeType eSendModeType = source.WhatIsMySendMode();
                 switch (eSendModeType)
                 {
-                    case DataObjectV71.Device.Common.CEnumDefine.SendModeType.Note:
-                    case DataObjectV71.Device.Common.CEnumDefine.SendModeType.SmbHost:
-                    case DataObjectV71.Device.Common.CEnumDefine.SendModeType.WebDAV:
+                    case DataObjectV71.Device.Common.CEnumDefine.SendModeType.NotRegistered:
+                    case DataObjectV71.Device.Common.CEnumDefine.SendModeType.Smb:
+                    case DataObjectV71.Device.Common.CEnumDefine.SendModeType.WebDav:
                         boolResult = false;
                         break;
                 }

@@ -1,7 +1,6 @@
 using System;
 using DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address;
 using DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address.Parameter;
-using DRADEVIO.bt.psa.v2.CommonUtility.TransCheck;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V71toV719.Address
 {

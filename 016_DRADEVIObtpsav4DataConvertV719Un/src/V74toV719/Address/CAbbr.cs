@@ -76,8 +76,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V74toV719.Address
                     // Delete. These slots receive the converted source data.
                     DataObjectV719.Device.Common.CEnumDefine.EEditFlag
                         flag = refDestList[i].EditFlag;
-                    if (flag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Add ||
-                        flag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Delete)
+                    if (flag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended ||
+                        flag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Deleted)
                     {
                         // 変更されている・登録されているならば、配列内に保存
                         // 以外なら保存しない
@@ -113,9 +113,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V74toV719.Address
                         DataObjectV74.Device.Common.CEnumDefine.EEditFlag
                             flag = _Abbr.EditFlag;
                         // 変更されていないものを更新対象とする
-                        if (flag == DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None ||
-                            flag == DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update ||
-                            flag == DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Write)
+                        if (flag == DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered ||
+                            flag == DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified ||
+                            flag == DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered)
                         {
 
                             // 送信種別のチェック
@@ -148,9 +148,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V74toV719.Address
             // Bluetooth, PostScan gateway and PostScan fax gateway destinations are not carried
             // into the new format. Every other send mode is accepted.
             DataObjectV74.Device.Common.CEnumDefine.SendModeType sendMode = source.WhatIsMySendMode();
-            if (sendMode == DataObjectV74.Device.Common.CEnumDefine.SendModeType.BlueToothSend
-                || sendMode == DataObjectV74.Device.Common.CEnumDefine.SendModeType.PostScanGWSend
-                || sendMode == DataObjectV74.Device.Common.CEnumDefine.SendModeType.PostScanFaxGW)
+            if (sendMode == DataObjectV74.Device.Common.CEnumDefine.SendModeType.NotRegistered
+                || sendMode == DataObjectV74.Device.Common.CEnumDefine.SendModeType.NotRegistered
+                || sendMode == DataObjectV74.Device.Common.CEnumDefine.SendModeType.Fax)
             {
                 return false;
             }

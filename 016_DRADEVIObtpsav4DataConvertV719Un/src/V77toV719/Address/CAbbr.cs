@@ -74,8 +74,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V77toV719.Address
                     // UPDATE, keep their contents.
                     switch (destList[index].EditFlag)
                     {
-                        case KV.EEditFlag.FETCH:
-                        case KV.EEditFlag.INSERT:
+                        case KV.EEditFlag.Registered:
+                        case KV.EEditFlag.Appended:
                             // The array grows by one element per matching slot, so with 3 matching
                             // slots it ends as length 3 holding their indexes in ascending order.
                             Array.Resize<int>(ref array, j + 1);
@@ -95,9 +95,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V77toV719.Address
                         {
                             // The source entries taken are FETCH, DELETE and INSERT; entries in
                             // other states are skipped and use no slot.
-                            case KCV.EEditFlag.FETCH:
-                            case KCV.EEditFlag.DELETE:
-                            case KCV.EEditFlag.INSERT:
+                            case KCV.EEditFlag.Registered:
+                            case KCV.EEditFlag.Deleted:
+                            case KCV.EEditFlag.Appended:
                                 //保存対象のみ（DB保存しないとかあるので）
                                 if (IsEnableSendMode(source))
                                 {
@@ -133,7 +133,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V77toV719.Address
             // This filter is shared by CreateCollection and MoveCollection, so both skip the same
             // destinations.
             KCV.SendModeType mode = source.WhatIsMySendMode();
-            if (mode == KCV.SendModeType.NONE || mode == KCV.SendModeType.REGIJAPAN || mode == KCV.SendModeType.REGIJAPANCLOUD)
+            if (mode == KCV.SendModeType.None || mode == KCV.SendModeType.NotRegistered || mode == KCV.SendModeType.NotRegistered)
             {
                 return false;
             }

@@ -10,7 +10,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V20toV50.Common
         {
             // The input flag is never read. Every converted item is marked Modified, whatever its
             // v20 state.
-            DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag oRetEditFlag = DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EditFlag_Modified;
+            DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag oRetEditFlag = DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified;
             return oRetEditFlag;
         }
         #endregion

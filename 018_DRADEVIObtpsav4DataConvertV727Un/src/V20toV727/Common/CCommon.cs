@@ -17,7 +17,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V20toV727.Common
         {
             // Every old edit flag maps to ADD_EDIT_DELETE. The value of objEditFlag does not
             // change the result.
-            return V30.Device.Common.CEnumDefine.EEditFlag.ADD_EDIT_DELETE;
+            return V30.Device.Common.CEnumDefine.EEditFlag.Appended;
         }
     }
 }

@@ -33,24 +33,20 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V23toV727.Common
             // Each V23 flag maps to the V727 flag of the same name, one case per member.
             switch (objEditFlag)
             {
-                case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eAdd:
-                    return DataObjectV727.Device.Common.CEnumDefine.EEditFlag.eAdd;
-                case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eDefault:
-                    return DataObjectV727.Device.Common.CEnumDefine.EEditFlag.eDefault;
-                case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eDelete:
-                    return DataObjectV727.Device.Common.CEnumDefine.EEditFlag.eDelete;
-                case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eModify:
-                    return DataObjectV727.Device.Common.CEnumDefine.EEditFlag.eModify;
-                case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eMove:
-                    return DataObjectV727.Device.Common.CEnumDefine.EEditFlag.eMove;
-                case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eNotUse:
-                    return DataObjectV727.Device.Common.CEnumDefine.EEditFlag.eNotUse;
-                case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eTemporary:
-                    return DataObjectV727.Device.Common.CEnumDefine.EEditFlag.eTemporary;
+                case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended:
+                    return DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Appended;
+                case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered:
+                    return DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Registered;
+                case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                    return DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Deleted;
+                case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified:
+                    return DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Modified;
+                case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered:
+                    return DataObjectV727.Device.Common.CEnumDefine.EEditFlag.NotRegistered;
                 // A value with no matching case, such as an undefined number cast to the enum,
                 // becomes eModify instead of raising an error.
                 default:
-                    return DataObjectV727.Device.Common.CEnumDefine.EEditFlag.eModify;
+                    return DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Modified;
             }
         }
     }

@@ -19,7 +19,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV20.Address
         public static DataObject.Device.Address.CAbbrCollection
                 CreateCollection(DataObjectV30.Device.Address.CAbbrCollection sourceList)
         {
-            return DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.CreateCollection(DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(sourceList));
+            return DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.CreateCollection(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(sourceList));
         }
 
         /// <summary>
@@ -37,7 +37,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV20.Address
         {
             // The Ver30 entries are converted to Ver23 first and then moved into destList starting
             // at intStartIndex.
-            return DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.MoveCollection(DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(sourceList), ref destList, intStartIndex);
+            return DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.MoveCollection(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(sourceList), ref destList, intStartIndex);
         }
 
         /// <summary>
@@ -53,7 +53,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV20.Address
             DataObjectV23.Device.Address.CAbbr t30toV23 = null;
             // Only dest is updated by the second step; the intermediate Ver23 entry is not
             // returned.
-            return DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.ConvertItem(DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV23.Address.CAbbr.ConvertItem(source, ref t30toV23), ref dest);
+            return DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.ConvertItem(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.ConvertItem(source, ref t30toV23), ref dest);
         }
         #endregion
     }

@@ -29,7 +29,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV20.Admin
             DataObjectV23.Device.AdminSetting.Network.CIPFiltering t30toV23 = null;
             // The Ver30 to Ver23 result feeds straight into the Ver23 to Ver20 conversion, which
             // writes to the caller's dest.
-            return DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertItem(DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertItem(source, ref t30toV23), ref dest);
+            return DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertItem(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertItem(source, ref t30toV23), ref dest);
         }
 
         /// <summary>
@@ -42,7 +42,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV20.Admin
         {
             // Address ranges take the same two steps, Ver30 to Ver23 and then Ver23 to Ver20, and
             // the intermediate list is not kept.
-            return DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertList(DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertList(sourceList));
+            return DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertList(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertList(sourceList));
         }
         #endregion
     }

@@ -25,7 +25,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV20.Admin
             // Null holder that the Ver30 to Ver23 step fills and returns as t23dest.
             DataObjectV23.Device.AdminSetting.Permanent.CWeeklyTimer t30toV23 = null;
             DataObjectV23.Device.AdminSetting.Permanent.CWeeklyTimer t23dest =
-                DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertItem(source, ref t30toV23);
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertItem(source, ref t30toV23);
 
             // Makes sure the second step always gets a Ver20 object to write into, so a caller
             // that passes null still gets a new instance back through dest.
@@ -46,7 +46,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV20.Admin
         {
             // The timer setting list goes through a Ver23 list that is thrown away after the
             // second step.
-            return DataConvertV23.UnityToUnity.V23toV20.Admin.CWeeklyTimer.ConvertList(DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertList(sourceList));
+            return DataConvertV23.UnityToUnity.V23toV20.Admin.CWeeklyTimer.ConvertList(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertList(sourceList));
         }
 
         /// <summary>
@@ -64,7 +64,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV20.Admin
             // Null holder for the Ver23 lunch time, filled by the first step.
             DataObjectV23.Device.AdminSetting.Permanent.Parameter.CLunchTime t30toV23 = null;
             DataObjectV23.Device.AdminSetting.Permanent.Parameter.CLunchTime t23dest =
-                DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertLunchTime(source, ref t30toV23);
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertLunchTime(source, ref t30toV23);
 
             // Creates the Ver20 lunch time when the caller passes null, so the second step never
             // receives a null dest.
@@ -90,7 +90,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV20.Admin
             // Null holder for the Ver23 overtime, filled by the first step.
             DataObjectV23.Device.AdminSetting.Permanent.Parameter.COverTime t30toV23 = null;
             DataObjectV23.Device.AdminSetting.Permanent.Parameter.COverTime t23dest =
-                DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertOverTime(source, ref t30toV23);
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertOverTime(source, ref t30toV23);
 
             // Creates the Ver20 overtime when the caller passes null, so the caller gets a new
             // instance back through dest.

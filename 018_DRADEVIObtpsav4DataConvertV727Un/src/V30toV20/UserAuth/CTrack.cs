@@ -21,7 +21,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV20.UserAuth
         {
             // The inner call runs first, so any failure or null result from the Ver30 to Ver23
             // step is what the Ver23 to Ver20 step receives.
-            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.CreateCollection(DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(sourceList));
+            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.CreateCollection(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(sourceList));
         }
 
         /// <summary>
@@ -37,7 +37,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV20.UserAuth
         {
             // A fresh Ver23 collection is built from sourceList on every call and then moved into
             // destList, so destList is the only collection this call changes.
-            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.MoveCollection(DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(sourceList), ref destList, intStartIndex);
+            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.MoveCollection(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(sourceList), ref destList, intStartIndex);
         }
 
         /// <summary>
@@ -50,7 +50,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV20.UserAuth
         {
             // Passing null as the Ver23 target makes the first step produce its own intermediate
             // object; only the caller's dest reaches the second step.
-            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertItem(DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertItem(source, null), dest);
+            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertItem(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertItem(source, null), dest);
         }
 
         /// <summary>
@@ -68,7 +68,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV20.UserAuth
             // Starts as null so the Ver30 to Ver23 step fills it; the caller only ever sees the
             // Ver20 result through dest.
             DataObjectV23.Device.UserAuth.Parameter.CTrackSetting t30toV23 = null;
-            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTrackSetting(DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTrackSetting(source, ref t30toV23), ref dest);
+            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTrackSetting(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTrackSetting(source, ref t30toV23), ref dest);
         }
 
         /// <summary>
@@ -86,7 +86,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV20.UserAuth
             // Null intermediate target, filled by the Ver30 to Ver23 counter conversion and
             // discarded after the second step.
             DataObjectV23.Device.UserAuth.Parameter.CTypeCounter t30toV23 = null;
-            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTypeCounter(DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTypeCounter(source, ref t30toV23), ref dest);
+            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTypeCounter(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTypeCounter(source, ref t30toV23), ref dest);
         }
 
         /// <summary>
@@ -104,7 +104,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV20.UserAuth
             // Null intermediate target, filled by the Ver30 to Ver23 size counter conversion and
             // used only as input to the second step.
             DataObjectV23.Device.UserAuth.Parameter.CSizeCounter t30toV23 = null;
-            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertSizeCounter(DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertSizeCounter(source, ref t30toV23), ref dest);
+            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertSizeCounter(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertSizeCounter(source, ref t30toV23), ref dest);
         }
 
         #endregion

@@ -20,7 +20,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV20.UserAuth
         {
             // The Ver23 collection built by the inner call is a temporary and is not returned to
             // the caller.
-            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.CreateCollection(DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(sourceList));
+            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.CreateCollection(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(sourceList));
         }
 
         /// <summary>
@@ -36,7 +36,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV20.UserAuth
         {
             // The source is rebuilt as a Ver23 collection before the move, so destList receives
             // Ver20 items only.
-            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.MoveCollection(DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(sourceList), ref destList, intStartIndex);
+            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.MoveCollection(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(sourceList), ref destList, intStartIndex);
         }
 
         /// <summary>
@@ -50,7 +50,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV20.UserAuth
         {
             // Null lets the Ver30 to Ver23 step create the intermediate user object itself; the
             // caller's dest is handed to the final step unchanged.
-            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertItem(DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV23.UserAuth.CUser.ConvertItem(source, null), dest);
+            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertItem(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertItem(source, null), dest);
         }
 
         /// <summary>
@@ -68,7 +68,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV20.UserAuth
             // Intermediate Ver23 setting starts as null and is filled by the first conversion
             // step.
             DataObjectV23.Device.UserAuth.Parameter.CAuthUserSetting t30toV23 = null;
-            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertAuthUserSetting(DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV23.UserAuth.CUser.ConvertAuthUserSetting(source, ref t30toV23), ref dest);
+            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertAuthUserSetting(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertAuthUserSetting(source, ref t30toV23), ref dest);
         }
 
         /// <summary>
@@ -86,7 +86,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV20.UserAuth
             // Intermediate Ver23 counter starts as null; only the Ver20 result is written back
             // through dest.
             DataObjectV23.Device.UserAuth.Parameter.CTypeCounter t30toV23 = null;
-            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertTypeCounter(DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV23.UserAuth.CUser.ConvertTypeCounter(source, ref t30toV23), ref dest);
+            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertTypeCounter(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertTypeCounter(source, ref t30toV23), ref dest);
         }
 
         /// <summary>
@@ -103,7 +103,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV20.UserAuth
         {
             // Intermediate Ver23 size counter starts as null and lives only for this call.
             DataObjectV23.Device.UserAuth.Parameter.CSizeCounter t30toV23 = null;
-            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertSizeCounter(DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV23.UserAuth.CUser.ConvertSizeCounter(source, ref t30toV23), ref dest);
+            return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertSizeCounter(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertSizeCounter(source, ref t30toV23), ref dest);
         }
 
         #endregion

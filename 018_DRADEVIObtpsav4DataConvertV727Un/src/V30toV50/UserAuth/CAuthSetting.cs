@@ -386,9 +386,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV50.UserAuth
         {
             // Omission cannot be stored in the destination, so it is mapped to Delete. All other
             // values pass through unchanged.
-            if (enmEditFlag == DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Omission)
+            if (enmEditFlag == DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered)
             {
-                enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete;
+                enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted;
             }
         }
         #endregion

@@ -304,11 +304,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV727.UserAuth
                     local.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
                     // EditFlag is passed by ref so a Clone flag on the new entry is rewritten in
                     // place.
-                    SetEditFlag(ref local.EditFlag);
+                    { var refEditFlag = local.EditFlag; SetEditFlag(ref refEditFlag); local.EditFlag = refEditFlag; }
                     break;
                 case "Nds":
                     local.IsEntryInfo = false;
-                    SetEditFlag(ref local.EditFlag);
+                    { var refEditFlag = local.EditFlag; SetEditFlag(ref refEditFlag); local.EditFlag = refEditFlag; }
                     break;
                 case "Ntlm":
                     local.Index = "1";
@@ -316,7 +316,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV727.UserAuth
                     local.ServerType = "Ntlm";
                     local.ServerName = source.NtlmDomain;
                     local.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                    SetEditFlag(ref local.EditFlag);
+                    { var refEditFlag = local.EditFlag; SetEditFlag(ref refEditFlag); local.EditFlag = refEditFlag; }
                     break;
                 default:
                     break;
@@ -337,7 +337,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV727.UserAuth
                 ServerName = source.ActiveDirectoryDomain,
                 ActiveDirectoryInfo = { ActiveDirectoryDomain = source.ActiveDirectoryDomain }
             };
-            SetEditFlag(ref dest.EditFlag);
+            { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
             return dest;
         }
 
@@ -348,8 +348,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV727.UserAuth
         private static void SetEditFlag(ref DataObjectV727.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
         {
             //Form0700pから'クローン後書き込む'ボタン押下時に、認証情報を全てクローンし端末に送信する場合、EditFlagが立っていないので'DeleteAndAdd'に書き換える
-            if (enmEditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Clone)
-                enmEditFlag = DataObjectV727.Device.Common.CEnumDefine.EEditFlag.DeleteAndAdd;
+            if (enmEditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Registered)
+                enmEditFlag = DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Deleted;
         }
         #endregion
 

@@ -85,9 +85,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV727.UserAuth
                     {
                         switch (sourceData.EditFlag)
                         {
-                            case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Edited:
-                            case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Added:
-                            case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Created:
+                            case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified:
+                            case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended:
 
                                 //部門情報を変換
                                 CTrack.ConvertItem(sourceData, destList[arrTargetIndex[intCount]]);

@@ -83,9 +83,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV727.UserAuth
                     {
                         switch (sourceData.EditFlag)
                         {
-                            case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Edited:
-                            case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Added:
-                            case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Created:
+                            case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified:
+                            case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended:
 
                                 //ユーザを変換
                                 CUser.ConvertItem(sourceData, destList[arrTargetIndex[intCount]], oAppOption);

@@ -31,8 +31,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V31toV727.Admin
             }
             // dest.LunchTime is passed by ref, so when it is null a new one is created and
             // assigned back; otherwise it is filled in place.
-            rDest.LunchTime = ConvertLunchTime(source.LunchTime, ref rDest.LunchTime);
-            rDest.OverTime = ConvertOverTime(source.OverTime, ref rDest.OverTime);
+            { var refLunchTime = rDest.LunchTime; rDest.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); rDest.LunchTime = refLunchTime; }
+            { var refOverTime = rDest.OverTime; rDest.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); rDest.OverTime = refOverTime; }
             {
                 // Permission must already exist on dest, because this block does not create it.
                 DataObjectV4_V727.Device.AdminSetting.Permanent.Parameter.CPermission objDest = rDest.Permission;

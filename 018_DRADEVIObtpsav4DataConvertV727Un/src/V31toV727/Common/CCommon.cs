@@ -15,30 +15,22 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V31toV727.Common
         {
             switch (objEditFlag)
             {
-                case DataObjectV3_V31.Device.Common.CEnumDefine.EEditFlag.IsDefault:
-                    return DataObjectV4_V727.Device.Common.CEnumDefine.EEditFlag.IsDefault;
+                case DataObjectV3_V31.Device.Common.CEnumDefine.EEditFlag.Registered:
+                    return DataObjectV4_V727.Device.Common.CEnumDefine.EEditFlag.Registered;
 
-                case DataObjectV3_V31.Device.Common.CEnumDefine.EEditFlag.IsDBFail:
-                    return DataObjectV4_V727.Device.Common.CEnumDefine.EEditFlag.IsDBFail;
 
-                case DataObjectV3_V31.Device.Common.CEnumDefine.EEditFlag.IsChange:
-                    return DataObjectV4_V727.Device.Common.CEnumDefine.EEditFlag.IsChange;
+                case DataObjectV3_V31.Device.Common.CEnumDefine.EEditFlag.Modified:
+                    return DataObjectV4_V727.Device.Common.CEnumDefine.EEditFlag.Modified;
 
-                case DataObjectV3_V31.Device.Common.CEnumDefine.EEditFlag.IsChangeByUsr:
-                    return DataObjectV4_V727.Device.Common.CEnumDefine.EEditFlag.IsChangeByUsr;
 
-                case DataObjectV3_V31.Device.Common.CEnumDefine.EEditFlag.IsDBFailParamDel:
-                    return DataObjectV4_V727.Device.Common.CEnumDefine.EEditFlag.IsDBFailParamDel;
+                case DataObjectV3_V31.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                    return DataObjectV4_V727.Device.Common.CEnumDefine.EEditFlag.Deleted;
 
-                case DataObjectV3_V31.Device.Common.CEnumDefine.EEditFlag.IsChangeParamDel:
-                    return DataObjectV4_V727.Device.Common.CEnumDefine.EEditFlag.IsChangeParamDel;
 
-                case DataObjectV3_V31.Device.Common.CEnumDefine.EEditFlag.IsFailParamDelErr:
-                    return DataObjectV4_V727.Device.Common.CEnumDefine.EEditFlag.IsFailParamDelErr;
             }
 
-            // Any value not listed falls back to IsChangeByUsr.
-            return DataObjectV4_V727.Device.Common.CEnumDefine.EEditFlag.IsChangeByUsr;
+            // Any value not listed falls back to Modified.
+            return DataObjectV4_V727.Device.Common.CEnumDefine.EEditFlag.Modified;
         }
 
         //--------------------------------------

@@ -399,7 +399,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V31toV727.UserAuth
                             destValue.ServerName = source.ActiveDirectoryDomain;
                             destValue.ServerType = "ActiveDirectory";
                             destValue.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-                            SetEditFlag(ref destValue.EditFlag);
+                            { var refEditFlag = destValue.EditFlag; SetEditFlag(ref refEditFlag); destValue.EditFlag = refEditFlag; }
                         }
                         break;
                     case "Nds":
@@ -407,7 +407,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V31toV727.UserAuth
                             // Nds sets no Index, name or type. The entry is only marked as not
                             // registered.
                             destValue.IsEntryInfo = false;
-                            SetEditFlag(ref destValue.EditFlag);
+                            { var refEditFlag = destValue.EditFlag; SetEditFlag(ref refEditFlag); destValue.EditFlag = refEditFlag; }
                         }
                         break;
                     case "Ntlm":
@@ -417,7 +417,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V31toV727.UserAuth
                             destValue.ServerType = "Ntlm";
                             destValue.ServerName = source.NtlmDomain;
                             destValue.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                            SetEditFlag(ref destValue.EditFlag);
+                            { var refEditFlag = destValue.EditFlag; SetEditFlag(ref refEditFlag); destValue.EditFlag = refEditFlag; }
                         }
                         break;
                 }
@@ -447,7 +447,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V31toV727.UserAuth
                     ActiveDirectoryDomain = source.ActiveDirectoryDomain
                 }
             };
-            SetEditFlag(ref dest.EditFlag);
+            { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
             return dest;
         }
 
@@ -459,9 +459,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V31toV727.UserAuth
         {
             // Only None becomes Create. An entry already flagged Update, Remove or another state
             // keeps that flag.
-            if (enmEditFlag == DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.None)
+            if (enmEditFlag == DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Registered)
             {
-                enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Create;
+                enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Appended;
             }
         }
 

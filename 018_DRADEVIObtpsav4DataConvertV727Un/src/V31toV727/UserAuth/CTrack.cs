@@ -54,8 +54,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V31toV727.UserAuth
                     switch (destList[i].EditFlag)
                     {
                         // 更新、削除
-                        case DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Update:
-                        case DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Remove:
+                        case DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Modified:
+                        case DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Deleted:
                         {
                             // The index array grows by one for each matching slot, keeping earlier
                             // positions. Example: Update at 3 and Remove at 5 give {3, 5}.
@@ -81,13 +81,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V31toV727.UserAuth
                         // Only source groups flagged None, Create or Error are moved. Each one
                         // fills the next collected slot, so it needs a matching slot in index.
                         if (// 参照
-                            enmEditFlag == DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None
+                            enmEditFlag == DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
                             // 作成
                             || enmEditFlag ==
-                            DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Create
+                            DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
                             // エラー
                             || enmEditFlag ==
-                            DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Error)
+                            DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError)
                         {
                             // ConvertItem writes into the existing destination object, so the
                             // collection itself is changed even though nothing is returned here.

@@ -44,8 +44,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V31toV727.UserAuth
                 {
                     switch (destList[i].EditFlag)
                     {
-                        case DataObjectV4_V727.Device.Common.CEnumDefine.EEditFlag.IsChange:
-                        case DataObjectV4_V727.Device.Common.CEnumDefine.EEditFlag.IsDBFailParamDel:
+                        case DataObjectV4_V727.Device.Common.CEnumDefine.EEditFlag.Modified:
+                        case DataObjectV4_V727.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             // sIndex grows by one slot per match, so it holds exactly the matching
                             // destination indexes in ascending order.
                             Array.Resize(ref sIndex, intCheckCounter + 1);
@@ -63,9 +63,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V31toV727.UserAuth
                     {
                         switch (sourceItem.EditFlag)
                         {
-                            case DataObjectV3_V31.Device.Common.CEnumDefine.EEditFlag.IsDefault:
-                            case DataObjectV3_V31.Device.Common.CEnumDefine.EEditFlag.IsDBFail:
-                            case DataObjectV3_V31.Device.Common.CEnumDefine.EEditFlag.IsChangeByUsr:
+                            case DataObjectV3_V31.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DataObjectV3_V31.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 // Only IsDefault, IsDBFail and IsChangeByUsr sources are written;
                                 // other flags are skipped and use up no destination slot.
                                 ConvertItem(sourceItem, destList[sIndex[intDataCounter]], oAppOption);

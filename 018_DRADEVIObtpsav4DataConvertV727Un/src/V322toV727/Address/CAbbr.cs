@@ -93,8 +93,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.Address
                     // Only slots marked DEL or DAT are treated as free to overwrite. Their
                     // positions are recorded in order, so the first usable source item fills the
                     // lowest free index.
-                    if ((work[i].EditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.DEL) ||
-                        (work[i].EditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.DAT))
+                    if ((work[i].EditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Deleted) ||
+                        (work[i].EditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Registered))
                     {
                         Array.Resize<int>(ref intDeleteIndex, intPointer + 1);
                         intDeleteIndex[intPointer] = i;
@@ -118,9 +118,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.Address
                         // flagged DEL, DAT, FDE or FUD are ignored and use up no slot.
                         switch (source.EditFlag)
                         {
-                            case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NEW:
-                            case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NON:
-                            case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.UPD:
+                            case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 if (IsEnableSendMode(source))
                                 {
                                     // The existing destination object is overwritten in place, so
@@ -159,9 +159,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.Address
             // The decision rests only on the send mode the entry reports about itself, not on its
             // edit flag.
             DataObjectV322.Device.Common.CEnumDefine.SendModeType smType = source.WhatIsMySendMode();
-            if (smType == DataObjectV322.Device.Common.CEnumDefine.SendModeType.IFaxMode ||
-                smType == DataObjectV322.Device.Common.CEnumDefine.SendModeType.SipFaxImode ||
-                smType == DataObjectV322.Device.Common.CEnumDefine.SendModeType.SipFaxTmode )
+            if (smType == DataObjectV322.Device.Common.CEnumDefine.SendModeType.Ifax ||
+                smType == DataObjectV322.Device.Common.CEnumDefine.SendModeType.SipFax ||
+                smType == DataObjectV322.Device.Common.CEnumDefine.SendModeType.SipFax )
             {
                 return false;
             }

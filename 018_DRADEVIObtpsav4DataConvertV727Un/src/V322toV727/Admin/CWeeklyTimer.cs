@@ -37,9 +37,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.Admin
             // Passing the field by ref lets ConvertLunchTime create the object when it is null.
             // Assigning the return value stores the same reference a second time. This form needs
             // LunchTime to be a field, since a property cannot be passed by ref.
-            work.LunchTime = ConvertLunchTime(source.LunchTime, ref work.LunchTime);
+            { var refLunchTime = work.LunchTime; work.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); work.LunchTime = refLunchTime; }
 
-            work.OverTime = ConvertOverTime(source.OverTime, ref work.OverTime);
+            { var refOverTime = work.OverTime; work.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); work.OverTime = refOverTime; }
 
             {
                 // Permission is not created here, so it must already exist on dest, or this throws

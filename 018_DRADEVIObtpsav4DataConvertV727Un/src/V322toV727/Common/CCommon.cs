@@ -15,14 +15,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.Common
         {
             switch (objEditFlag)
             {
-                case DataObjectV322SMConnect.EEditFlag.NEW: return DataObjectV727SMConnect.EEditFlag.NEW;
-                case DataObjectV322SMConnect.EEditFlag.NON: return DataObjectV727SMConnect.EEditFlag.NON;
-                case DataObjectV322SMConnect.EEditFlag.DEL: return DataObjectV727SMConnect.EEditFlag.DEL;
-                case DataObjectV322SMConnect.EEditFlag.UPD: return DataObjectV727SMConnect.EEditFlag.UPD;
-                case DataObjectV322SMConnect.EEditFlag.DAT: return DataObjectV727SMConnect.EEditFlag.DAT;
-                case DataObjectV322SMConnect.EEditFlag.FDE: return DataObjectV727SMConnect.EEditFlag.FDE;
-                case DataObjectV322SMConnect.EEditFlag.FUD: return DataObjectV727SMConnect.EEditFlag.FUD;
-                default: return DataObjectV727SMConnect.EEditFlag.UPD;
+                case DataObjectV322SMConnect.EEditFlag.Appended: return DataObjectV727SMConnect.EEditFlag.Appended;
+                case DataObjectV322SMConnect.EEditFlag.Registered: return DataObjectV727SMConnect.EEditFlag.Registered;
+                case DataObjectV322SMConnect.EEditFlag.Deleted: return DataObjectV727SMConnect.EEditFlag.Deleted;
+                case DataObjectV322SMConnect.EEditFlag.Modified: return DataObjectV727SMConnect.EEditFlag.Modified;
+                default: return DataObjectV727SMConnect.EEditFlag.Modified;
             }
         }
 

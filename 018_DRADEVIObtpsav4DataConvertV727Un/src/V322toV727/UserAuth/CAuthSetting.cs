@@ -348,13 +348,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.UserAuth
                     result.ServerType = "ActiveDirectory";
                     result.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
                     
-                    SetEditFlag(ref result.EditFlag);
+                    { var refEditFlag = result.EditFlag; SetEditFlag(ref refEditFlag); result.EditFlag = refEditFlag; }
                     break;
                 case "Nds":
                     // The NDS entry is marked as not registered and carries no index, server name
                     // or type.
                     result.IsEntryInfo = false;
-                    SetEditFlag(ref result.EditFlag);
+                    { var refEditFlag = result.EditFlag; SetEditFlag(ref refEditFlag); result.EditFlag = refEditFlag; }
                     break;
                 case "Ntlm":
                     result.Index = "1";
@@ -363,7 +363,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.UserAuth
                     result.ServerName = source.NtlmDomain;
                     result.NtlmInfo.NtlmDomain = source.NtlmDomain;
                     
-                    SetEditFlag(ref result.EditFlag);
+                    { var refEditFlag = result.EditFlag; SetEditFlag(ref refEditFlag); result.EditFlag = refEditFlag; }
                     break;
                 default:
                     break;
@@ -386,7 +386,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.UserAuth
                 ServerName = source.ActiveDirectoryDomain,
                 ActiveDirectoryInfo = { ActiveDirectoryDomain = source.ActiveDirectoryDomain },
             };
-            SetEditFlag(ref result.EditFlag);
+            { var refEditFlag = result.EditFlag; SetEditFlag(ref refEditFlag); result.EditFlag = refEditFlag; }
 
             return result;
         }
@@ -396,9 +396,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.UserAuth
         /// </summary>
         private static void SetEditFlag( ref CEnumDefine.EEditFlag enmEditFlag)
         {
-            if (enmEditFlag == CEnumDefine.EEditFlag.Timeout )
+            if (enmEditFlag == CEnumDefine.EEditFlag.Registered )
             {
-                enmEditFlag = CEnumDefine.EEditFlag.Normal;
+                enmEditFlag = CEnumDefine.EEditFlag.Registered;
             }
         }
     }

@@ -1,6 +1,5 @@
 using System;
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;
-using DRADEVIO.bt.psa.v2.DataConvert.Exceptions;
 using V322 = DRADEVIO.bt.psa.v4.DataObjectV322;
 using V727 = DRADEVIO.bt.psa.v4.DataObjectV727;
 using DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.Common;
@@ -71,9 +70,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.UserAuth
                     switch (destList[i].EditFlag)
                     {
                         // 新規追加
-                        case V727.Device.Common.CEnumDefine.EEditFlag.Add:
+                        case V727.Device.Common.CEnumDefine.EEditFlag.Appended:
                         // 変更
-                        case V727.Device.Common.CEnumDefine.EEditFlag.Change:
+                        case V727.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // The array grows one slot per match, so after the loop its length
                             // always equals intEditDataCount.
                             Array.Resize(ref intEditIndex, intEditDataCount + 1);
@@ -98,9 +97,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.UserAuth
                             // None is accepted here as well as Add and Change, so an unedited
                             // source item still uses up a destination slot. Any other source flag
                             // is skipped and does not advance the slot.
-                            case V322.Device.Common.CEnumDefine.EEditFlag.None:
-                            case V322.Device.Common.CEnumDefine.EEditFlag.Add:
-                            case V322.Device.Common.CEnumDefine.EEditFlag.Change:
+                            case V322.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case V322.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case V322.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 // The existing destination object is updated in place. The return
                                 // value is not needed because the item already belongs to
                                 // destList.

@@ -1,6 +1,5 @@
 using System;
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;
-using DRADEVIO.bt.psa.v2.DataConvert.Exceptions;
 using V322 = DRADEVIO.bt.psa.v4.DataObjectV322;
 using V727 = DRADEVIO.bt.psa.v4.DataObjectV727;
 using DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.Common;
@@ -72,9 +71,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.UserAuth
                     switch (destList[i].EditFlag)
                     {
                         // 新規追加
-                        case V727.Device.Common.CEnumDefine.EEditFlag.Add:
+                        case V727.Device.Common.CEnumDefine.EEditFlag.Appended:
                         // 変更
-                        case V727.Device.Common.CEnumDefine.EEditFlag.Change:
+                        case V727.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // The array grows by one per match, so its length always matches
                             // intEditDataCount.
                             Array.Resize(ref intEditIndex, intEditDataCount + 1);
@@ -98,9 +97,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.UserAuth
                             // None counts as accepted, like Add and Change, so unedited source
                             // users also take a slot. Other flags are skipped without taking a
                             // slot.
-                            case V322.Device.Common.CEnumDefine.EEditFlag.None:
-                            case V322.Device.Common.CEnumDefine.EEditFlag.Add:
-                            case V322.Device.Common.CEnumDefine.EEditFlag.Change:
+                            case V322.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case V322.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case V322.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 // This writes into the existing destination user. The return value
                                 // is not needed.
                                 ConvertItem(oSource, destList[intEditIndex[intChangeCount]], oAppOption);

@@ -35,8 +35,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V32toV727.Admin
             }
             // The ref argument lets a null LunchTime or OverTime field be created and assigned in
             // place; the assignment from the return value is the same object.
-            objWeeklyTimer.LunchTime = ConvertLunchTime(source.LunchTime, ref objWeeklyTimer.LunchTime);
-            objWeeklyTimer.OverTime = ConvertOverTime(source.OverTime, ref objWeeklyTimer.OverTime);
+            { var refLunchTime = objWeeklyTimer.LunchTime; objWeeklyTimer.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); objWeeklyTimer.LunchTime = refLunchTime; }
+            { var refOverTime = objWeeklyTimer.OverTime; objWeeklyTimer.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); objWeeklyTimer.OverTime = refOverTime; }
 
             // Permission must already exist on dest, since it is written to without being created.
             var objPermission = objWeeklyTimer.Permission;

@@ -16,23 +16,17 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V32toV727.Common
             // Every named source flag maps to the same-named destination flag.
             switch (objEditFlag)
             {
-                case SrcCommon.CEnumDefine.EEditFlag.New:
-                    return DestCommon.CEnumDefine.EEditFlag.New;
-                case SrcCommon.CEnumDefine.EEditFlag.Unchanged:
+                case SrcCommon.CEnumDefine.EEditFlag.Appended:
+                    return DestCommon.CEnumDefine.EEditFlag.Appended;
+                case SrcCommon.CEnumDefine.EEditFlag.Registered:
                     return DestCommon.CEnumDefine.EEditFlag.Unchanged;
-                case SrcCommon.CEnumDefine.EEditFlag.Edit:
-                    return DestCommon.CEnumDefine.EEditFlag.Edit;
-                case SrcCommon.CEnumDefine.EEditFlag.Refer:
-                    return DestCommon.CEnumDefine.EEditFlag.Refer;
-                case SrcCommon.CEnumDefine.EEditFlag.Delete:
-                    return DestCommon.CEnumDefine.EEditFlag.Delete;
-                case SrcCommon.CEnumDefine.EEditFlag.Recover:
-                    return DestCommon.CEnumDefine.EEditFlag.Recover;
-                case SrcCommon.CEnumDefine.EEditFlag.DeleteUnavailable:
-                    return DestCommon.CEnumDefine.EEditFlag.DeleteUnavailable;
+                case SrcCommon.CEnumDefine.EEditFlag.Modified:
+                    return DestCommon.CEnumDefine.EEditFlag.Modified;
+                case SrcCommon.CEnumDefine.EEditFlag.Deleted:
+                    return DestCommon.CEnumDefine.EEditFlag.Deleted;
                 // Any other value falls back to Refer.
                 default:
-                    return DestCommon.CEnumDefine.EEditFlag.Refer;
+                    return DestCommon.CEnumDefine.EEditFlag.Registered;
             }
         }
 

@@ -338,13 +338,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V32toV727.UserAuth
                     result.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
                     // Applied after the other fields so that a new entry is never flagged as an
                     // insert; see SetEditFlag.
-                    SetEditFlag(ref result.EditFlag);
+                    { var refEditFlag = result.EditFlag; SetEditFlag(ref refEditFlag); result.EditFlag = refEditFlag; }
                     break;
                 case "Nds":
                     // An "Nds" entry gets no Index, server name or type. It is still added first
                     // to the list, and padding then starts at 2.
                     result.IsEntryInfo = false;
-                    SetEditFlag(ref result.EditFlag);
+                    { var refEditFlag = result.EditFlag; SetEditFlag(ref refEditFlag); result.EditFlag = refEditFlag; }
                     break;
                 case "Ntlm":
                     result.Index = "1";
@@ -352,7 +352,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V32toV727.UserAuth
                     result.ServerType = source.ServerType;
                     result.ServerName = source.NtlmDomain;
                     result.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                    SetEditFlag(ref result.EditFlag);
+                    { var refEditFlag = result.EditFlag; SetEditFlag(ref refEditFlag); result.EditFlag = refEditFlag; }
                     break;
             }
             return resultdsAuthenticationServerInfo;
@@ -372,16 +372,16 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V32toV727.UserAuth
                 ServerName = source.ActiveDirectoryDomain,
                 ActiveDirectoryInfo = {ActiveDirectoryDomain = source.ActiveDirectoryDomain}
             };
-            SetEditFlag(ref resultdsAuthenticationServerInfo.EditFlag);
+            { var refEditFlag = resultdsAuthenticationServerInfo.EditFlag; SetEditFlag(ref refEditFlag); resultdsAuthenticationServerInfo.EditFlag = refEditFlag; }
             return resultdsAuthenticationServerInfo;
         }
 
         //2018/07/04 編集フラグの特殊対応
         private static void SetEditFlag(ref V727EditFlag enmEditFlag)
         {
-            if (enmEditFlag == V727EditFlag.Insert)
+            if (enmEditFlag == V727EditFlag.Appended)
             {
-                enmEditFlag = V727EditFlag.Update;
+                enmEditFlag = V727EditFlag.Modified;
             }
         }
 

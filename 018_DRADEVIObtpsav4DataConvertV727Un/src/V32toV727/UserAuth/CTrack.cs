@@ -65,7 +65,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V32toV727.UserAuth
                 for (int idx2 = intStartIndex; idx2 <= destList.Count - 1; idx2++)
                 {
                     V727EditFlag enmEditFlag = destList[idx2].EditFlag;
-                    if ((enmEditFlag == V727EditFlag.Delete) || (enmEditFlag == V727EditFlag.Insert))
+                    if ((enmEditFlag == V727EditFlag.Deleted) || (enmEditFlag == V727EditFlag.Appended))
                     {
                         // The index array grows by one slot per match, copying the earlier
                         // entries, so diff holds the matching dest positions in order.
@@ -90,7 +90,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V32toV727.UserAuth
                 foreach (V32TrackInfo source in sourceList)
                 {
                     V32EditFlag enmEditFlag = source.EditFlag;
-                    if (enmEditFlag == V32EditFlag.None || enmEditFlag == V32EditFlag.Update || enmEditFlag == V32EditFlag.NoChange)
+                    if (enmEditFlag == V32EditFlag.Registered || enmEditFlag == V32EditFlag.Modified || enmEditFlag == V32EditFlag.Registered)
                     {
                         // ConvertItem fills the existing dest item in place, so the changes appear
                         // in destList through that shared reference.

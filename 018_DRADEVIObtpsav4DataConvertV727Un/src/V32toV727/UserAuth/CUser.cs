@@ -57,7 +57,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V32toV727.UserAuth
                     CEnumDefine.EEditFlag objEditFlag = data[i].EditFlag;
                     // Only destination items flagged Edit or Delete are reused as targets; their
                     // positions are collected in ascending order.
-                    if (objEditFlag == CEnumDefine.EEditFlag.Edit || objEditFlag == CEnumDefine.EEditFlag.Delete)
+                    if (objEditFlag == CEnumDefine.EEditFlag.Modified || objEditFlag == CEnumDefine.EEditFlag.Deleted)
                     {
                         int[] intIndexss = intIndexs;
                         intIndexs = new int[intIndex + 1];
@@ -75,7 +75,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V32toV727.UserAuth
                 foreach (SrcUserAuth.CUserInfo UIItem in sourceList)
                 {
                     SrcCommon.CEnumDefine.EEditFlag objEditFlag = UIItem.EditFlag;
-                    if (objEditFlag == SrcCommon.CEnumDefine.EEditFlag.Unchanged || objEditFlag == SrcCommon.CEnumDefine.EEditFlag.New || objEditFlag == SrcCommon.CEnumDefine.EEditFlag.Refer)
+                    if (objEditFlag == SrcCommon.CEnumDefine.EEditFlag.Registered || objEditFlag == SrcCommon.CEnumDefine.EEditFlag.Appended || objEditFlag == SrcCommon.CEnumDefine.EEditFlag.Registered)
                     {
                         ConvertItem(UIItem, (data)[intIndexs[intImageListIndex]], oAppOption);
                         intImageListIndex++;

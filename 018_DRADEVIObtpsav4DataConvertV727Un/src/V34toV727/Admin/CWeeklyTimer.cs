@@ -36,10 +36,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V34toV727.Admin
             }
             // 昼休み時間設定
             // Lunch time setting
-            _WeeklyTimer.LunchTime = ConvertLunchTime(source.LunchTime, ref _WeeklyTimer.LunchTime);
+            { var refLunchTime = _WeeklyTimer.LunchTime; _WeeklyTimer.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); _WeeklyTimer.LunchTime = refLunchTime; }
             // 残業時間帯設定
             // Overtime setting
-            _WeeklyTimer.OverTime = ConvertOverTime(source.OverTime, ref _WeeklyTimer.OverTime);
+            { var refOverTime = _WeeklyTimer.OverTime; _WeeklyTimer.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); _WeeklyTimer.OverTime = refOverTime; }
             // 個別制限項目設定
             // Individual restriction item settings
             DRADEVIO.bt.psa.v4.DataObjectV727.Device.AdminSetting.Permanent.Parameter.CPermission _Permission = _WeeklyTimer.Permission;

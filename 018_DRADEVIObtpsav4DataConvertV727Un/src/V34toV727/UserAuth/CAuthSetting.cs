@@ -407,12 +407,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V34toV727.UserAuth
                     w_dataWork.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
                     // SetEditFlag turns New into Add on the freshly created entry, so the entry is
                     // treated as an addition.
-                    SetEditFlag(ref w_dataWork.EditFlag);
+                    { var refEditFlag = w_dataWork.EditFlag; SetEditFlag(ref refEditFlag); w_dataWork.EditFlag = refEditFlag; }
                     break;
                 // Novell
                 case "Nds":
                     w_dataWork.IsEntryInfo = false;
-                    SetEditFlag(ref w_dataWork.EditFlag);
+                    { var refEditFlag = w_dataWork.EditFlag; SetEditFlag(ref refEditFlag); w_dataWork.EditFlag = refEditFlag; }
                     break;
                 // NTLM
                 case "Ntlm":
@@ -421,7 +421,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V34toV727.UserAuth
                     w_dataWork.ServerType = "Ntlm";
                     w_dataWork.ServerName = source.NtlmDomain;
                     w_dataWork.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                    SetEditFlag(ref w_dataWork.EditFlag);
+                    { var refEditFlag = w_dataWork.EditFlag; SetEditFlag(ref refEditFlag); w_dataWork.EditFlag = refEditFlag; }
                     break;
             }
 
@@ -447,7 +447,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V34toV727.UserAuth
                     ActiveDirectoryDomain = source.ActiveDirectoryDomain
                 }
             };
-            SetEditFlag(ref w_dataWork.EditFlag);
+            { var refEditFlag = w_dataWork.EditFlag; SetEditFlag(ref refEditFlag); w_dataWork.EditFlag = refEditFlag; }
 
             return w_dataWork;
         }
@@ -458,9 +458,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V34toV727.UserAuth
         private static void SetEditFlag(ref DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
         {
             // Only New is remapped. Every other edit state is left unchanged.
-            if (enmEditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.New)
+            if (enmEditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Appended)
             {
-                enmEditFlag = DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Add;
+                enmEditFlag = DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Appended;
             }
         }
     }

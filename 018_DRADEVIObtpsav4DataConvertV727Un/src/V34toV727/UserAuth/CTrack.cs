@@ -50,9 +50,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V34toV727.UserAuth
                             switch (withBlock[i].EditFlag)
                             {
                                 // 修正
-                                case DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Edit:
+                                case DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 // 新規
-                                case DataObjectV727.Device.Common.CEnumDefine.EEditFlag.New:
+                                case DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Appended:
                                     // The array grows by one element for each Edit or New
                                     // destination slot, and the existing values are copied across.
                                     // intEditIndex ends up holding the slot positions in ascending
@@ -77,11 +77,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V34toV727.UserAuth
                             switch (elements.EditFlag)
                             {
                                 // 無し
-                                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None:
+                                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 // 作成済
-                                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Create:
+                                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 // 追加しながら修正
-                                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add:
                                     // Matching source tracks are written in their own order into
                                     // the recorded slots. If there are more matching source tracks
                                     // than slots, intEditIndex[k] goes past the end of the array

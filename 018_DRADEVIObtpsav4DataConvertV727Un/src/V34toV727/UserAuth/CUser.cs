@@ -62,8 +62,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V34toV727.UserAuth
                 for (int i = intStartIndex; i <= tArray.Count - 1; i++)
                 {
                     DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag c_EEditFlag = tArray[i].EditFlag;
-                    if (c_EEditFlag == DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.ADD_MODIFY ||
-                        c_EEditFlag == DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.MODIFY_ONLY)
+                    if (c_EEditFlag == DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Appended ||
+                        c_EEditFlag == DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Modified)
                     {
                         int[] PartitionIndexTemp = PartitionIndex;
                         PartitionIndex = new int[intIndex + 1];
@@ -86,9 +86,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V34toV727.UserAuth
                         // Source items flagged NONE, ADD or DELETE_FLAG are paired, in order, with
                         // the collected destination slots. The first such item fills the first
                         // slot, the second fills the second, and so on.
-                        if (c_EEditFlag == DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NONE ||
-                        c_EEditFlag == DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ADD ||
-                        c_EEditFlag == DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DELETE_FLAG)
+                        if (c_EEditFlag == DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered ||
+                        c_EEditFlag == DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended ||
+                        c_EEditFlag == DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted)
                         {
                             // tIndex is never compared with the number of collected slots. If
                             // there are more matching source items than slots,

@@ -1,7 +1,6 @@
 using System;
 
 using DRADEVIO.bt.psa.v4.DataObjectV727.Device.Address;
-using DRADEVIO.bt.psa.v4.DataInterfaceV2.SetupConvert;
 using DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V401toV727.Common;
 
 
@@ -65,8 +64,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V401toV727.Address
             {
                 switch (_oDestList_Rev[i].EditFlag)
                 {                              //取得「V5(正)」、削除「V5(正)」
-                    case DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Remove:
-                    case DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Get:
+                    case DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                    case DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Registered:
                         // The array grows by one element per hit, so it stays null when nothing
                         // matches; the count check below stops it from being indexed in that case.
                         Array.Resize(ref intTargetIndex, intTargetCount + 1); //項目数分格納できるように要素数を広げる
@@ -102,9 +101,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V401toV727.Address
                 // Source entries with any other edit flag are skipped and use up no target slot.
                 switch (_oSource.EditFlag)
                 {
-                    case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None:
-                    case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add:
-                    case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Set:    //Modify
+                    case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered:
+                    case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended:
                         //送信モードが「Emailグループ」「Faxグループ」の場合は変換しない
                         if (IsEnableSendMode(_oSource))
                         {
@@ -138,9 +136,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V401toV727.Address
             // Undefined is rejected along with the two group modes, so an entry with no send mode
             // is never converted.
             DataObjectV401.Device.Common.CEnumDefine.SendModeType sendMode = _oSource.WhatIsMySendMode();
-            if (   sendMode == DataObjectV401.Device.Common.CEnumDefine.SendModeType.Undefined    
-                || sendMode == DataObjectV401.Device.Common.CEnumDefine.SendModeType.Email_Group  
-                || sendMode == DataObjectV401.Device.Common.CEnumDefine.SendModeType.Fax_Group )  
+            if (   sendMode == DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered    
+                || sendMode == DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered  
+                || sendMode == DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered )  
                 return false;
             return true;
         }

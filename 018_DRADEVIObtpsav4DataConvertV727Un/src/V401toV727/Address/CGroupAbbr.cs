@@ -1,7 +1,6 @@
 using System;
 
 using DRADEVIO.bt.psa.v4.DataObjectV727;
-using DRADEVIO.bt.psa.v4.DataInterfaceV2.SetupConvert;
 using DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V401toV727.Common;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V401toV727.Address

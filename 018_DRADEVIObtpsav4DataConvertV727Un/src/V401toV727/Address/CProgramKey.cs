@@ -1,6 +1,5 @@
 using System;
 
-using DRADEVIO.bt.psa.v4.DataInterfaceV2.SetupConvert;
 using DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V401toV727.Common;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V401toV727.Address

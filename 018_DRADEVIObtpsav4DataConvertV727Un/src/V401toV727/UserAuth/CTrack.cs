@@ -52,7 +52,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V401toV727.UserAuth
                 for (i = intStartIndex; i <= destList.Count - 1; i++)
                 {
                     DataObjectV727.Device.Common.CEnumDefine.EEditFlag enEditFlag = destList[i].EditFlag;
-                    if (enEditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.MODIFY || enEditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.DELETE)
+                    if (enEditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Modified || enEditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Deleted)
                     {
                         // Grows the array one element at a time, copying the indexes collected so
                         // far.
@@ -77,9 +77,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V401toV727.UserAuth
                         // Only NONE, ADD and TRANSFER items are moved, and each one takes the next
                         // collected slot. Example: slots {3,5} and three eligible items mean the
                         // third item would read past the array.
-                        if (enEditFlag == CEnumDefine.EEditFlag.NONE
-                            || enEditFlag == CEnumDefine.EEditFlag.ADD
-                            || enEditFlag == CEnumDefine.EEditFlag.TRANSFER)
+                        if (enEditFlag == CEnumDefine.EEditFlag.Registered
+                            || enEditFlag == CEnumDefine.EEditFlag.Appended
+                            || enEditFlag == CEnumDefine.EEditFlag.Registered)
                         {
                             ConvertItem(item, destList[indexAry[moveCount]]);
                             moveCount++;

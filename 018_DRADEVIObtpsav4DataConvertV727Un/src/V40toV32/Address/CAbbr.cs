@@ -51,9 +51,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V40toV32.Address
             {
                 // SMTP (P640), LDAP and the secondary LDAP destination are rejected; every other
                 // send mode, including any added later, falls to the default and is accepted.
-                case CEnumDefine.SendModeType.E_ABBR_SEMD_MODE_SMTP_P640:           //smtp(P640)送信
-                case CEnumDefine.SendModeType.E_ABBR_SEMD_MODE_LDAP:                //LDAP送信
-                case CEnumDefine.SendModeType.E_ABBR_SEMD_MODE_LDAP_BACKUP_GLOBAL:  //セカンダリLDAP送り先
+                case CEnumDefine.SendModeType.NotRegistered:           //smtp(P640)送信
                     return false;
                 default:
                     return true;

@@ -1,7 +1,6 @@
 using DRADEVIO.bt.psa.v4.DataObjectV727.Device.AdminSetting.Permanent;
 using DRADEVIO.bt.psa.v4.DataObjectV727.Device.AdminSetting.Permanent.Parameter;
 using DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common;
-using DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.Parameter;
 
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V40toV727.Admin
@@ -39,9 +38,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V40toV727.Admin
 
 		// Passing by ref lets a missing LunchTime be created and assigned back. This requires
 		// LunchTime to be a field, not a property. OverTime below works the same way.
-		destResult.LunchTime = ConvertLunchTime(source.LunchTime, ref destResult.LunchTime);
+		{ var refLunchTime = destResult.LunchTime; destResult.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); destResult.LunchTime = refLunchTime; }
 
-		destResult.OverTime = ConvertOverTime(source.OverTime, ref destResult.OverTime);
+		{ var refOverTime = destResult.OverTime; destResult.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); destResult.OverTime = refOverTime; }
 
 			// The existing Permission object is updated, and only its two print flags are copied.
 			CPermission permission = destResult.Permission;

@@ -17,29 +17,23 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V40toV727.Common
             // The seven known flags map one-to-one by name.
             switch (objEditFlag)
             {
-                case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Initialize:
-                    return CEnumDefine.EEditFlag.Initialize;
+                case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered:
+                    return CEnumDefine.EEditFlag.Registered;
 
-                case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None:
-                    return CEnumDefine.EEditFlag.None;
 
-                case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add:
-                    return CEnumDefine.EEditFlag.Add;
+                case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended:
+                    return CEnumDefine.EEditFlag.Appended;
 
-                case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete:
-                    return CEnumDefine.EEditFlag.Delete;
-                case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Edit:
-                    return CEnumDefine.EEditFlag.Edit;
+                case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                    return CEnumDefine.EEditFlag.Deleted;
+                case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified:
+                    return CEnumDefine.EEditFlag.Modified;
 
-                case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Comment:
-                    return CEnumDefine.EEditFlag.Comment;
 
-                case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DeleteDisplay:
-                    return CEnumDefine.EEditFlag.DeleteDisplay;
 
                 // Any other value is treated as a deletion.
                 default:
-                    return CEnumDefine.EEditFlag.Delete;
+                    return CEnumDefine.EEditFlag.Deleted;
             }
         }
 

@@ -359,11 +359,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V40toV727.UserAuth
                     destList.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
                     // The edit flag is normalised the same way for every entry added to the server
                     // list.
-                    SetEditFlag(ref destList.EditFlag);
+                    { var refEditFlag = destList.EditFlag; SetEditFlag(ref refEditFlag); destList.EditFlag = refEditFlag; }
                     break;
                 case "Nds":
                     destList.IsEntryInfo = false;
-                    SetEditFlag(ref destList.EditFlag);
+                    { var refEditFlag = destList.EditFlag; SetEditFlag(ref refEditFlag); destList.EditFlag = refEditFlag; }
                     break;
                 case "Ntlm":
                     destList.Index = "1";
@@ -371,7 +371,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V40toV727.UserAuth
                     destList.ServerType = "Ntlm";
                     destList.ServerName = source.NtlmDomain;
                     destList.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                    SetEditFlag(ref destList.EditFlag);
+                    { var refEditFlag = destList.EditFlag; SetEditFlag(ref refEditFlag); destList.EditFlag = refEditFlag; }
                     break;
             }
             return destList;
@@ -394,7 +394,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V40toV727.UserAuth
                 ActiveDirectoryInfo = { ActiveDirectoryDomain = source.ActiveDirectoryDomain }
             };
 
-            SetEditFlag(ref destList.EditFlag);
+            { var refEditFlag = destList.EditFlag; SetEditFlag(ref refEditFlag); destList.EditFlag = refEditFlag; }
             return destList;
         }
 
@@ -405,9 +405,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V40toV727.UserAuth
         /// <remarks></remarks>
         private static void SetEditFlag(ref DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
         {
-            if (enmEditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.EDIT_NONE_MODIFY)
+            if (enmEditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Modified)
             {
-                enmEditFlag = DataObjectV727.Device.Common.CEnumDefine.EEditFlag.EDIT_NONE;
+                enmEditFlag = DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Modified;
             }
         }
     }

@@ -56,8 +56,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V40toV727.UserAuth
                 {
                     switch (destListTemp[i].EditFlag)
                     {
-                        case DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.EDIT_MODIFY:
-                        case DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.EDIT_NONE_MODIFY:
+                        case DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // The array grows by one element for each match, and its length always
                             // equals intMatchCount.
                             Array.Resize(ref arrMatchIndex, intMatchCount + 1);
@@ -77,9 +76,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V40toV727.UserAuth
                         // a slot.
                         switch (item.EditFlag)
                         {
-                            case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EDIT_DELETE:
-                            case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EDIT_NONE:
-                            case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EDIT_NEW:
+                            case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                            case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 // ConvertItem fills the existing dest object in place, so the
                                 // collection entry changes without being reassigned.
                                 ConvertItem(item, destListTemp[arrMatchIndex[intSourceIndex]]);

@@ -67,8 +67,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V40toV727.UserAuth
 					// Entries with any other edit flag are skipped and keep their contents.
 					switch (uiDestList[i].EditFlag)
 					{
-						case DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Add:
-						case DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Edit:
+						case DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Appended:
+						case DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Modified:
 							// Grows the array by one slot per match and copies the earlier
 							// positions across. For example, matches at 2, 5 and 7 give [2, 5, 7].
 							int[] oldArray = arrIndex;
@@ -94,9 +94,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V40toV727.UserAuth
 						// goes into dest[2] and item 2 into dest[5].
 						switch (item.EditFlag)
 						{
-							case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None:
-							case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Initialize:
-							case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete:
+							case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered:
+							case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted:
 								// 入替を行う
 								CUser.ConvertItem(item, uiDestList[arrIndex[intLoopCount]] , oAppOption);
 								intLoopCount = intLoopCount + 1;

@@ -66,8 +66,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V41toV727.Address
 				{
 					switch (tmpDestAbbrCollection[i].EditFlag)
 					{
-						case DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Add:		// 追加
-						case DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.AddDel:	// 追加削除
+						case DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Appended:		// 追加
 							int[] arrayTmp = arrayDestIndex;
 							// The array grows by one slot per match, copying the previous slots
 							// first; with three matches the lengths go 1, 2, 3.
@@ -94,9 +93,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V41toV727.Address
 					{
 						switch (dataItem.EditFlag)
 						{
-							case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Mod:		//変更
-							case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Del:		//削除
-							case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ModDel:	//変更削除
+							case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified:		//変更
+							case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted:		//削除
 								// 送信用のデータではない場合は、処理を行わない
 								if (IsEnableSendMode(dataItem))
 								{
@@ -135,14 +133,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V41toV727.Address
 			switch(sendMode)
 			{
 				// ・本体内部は送信用モードではない
-				case CEnumDefine.SendModeType.System:
-				case CEnumDefine.SendModeType.VirtualPrinterSMB:	// bt拡張
-				case CEnumDefine.SendModeType.VirtualPrinterWebDAV: // bt拡張
+				case CEnumDefine.SendModeType.NotRegistered:
 					bolSendMode = false;
 					break;
 
 				// ・ファクスは送信用だが、ソースにない(ファクス部が製番によっては存在しない場合がある)場合があるので、別途対応が必要
-				case CEnumDefine.SendModeType.FaxServer:
 				default:
                     break;
 

@@ -64,7 +64,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V421toV727.Address
                 // 先頭のBlankを除いて、NotChangeのデータ数をカウントし、indexを保存する
                 for (var i = intStartIndex; i <= destList.Count - 1; i++) {
                     DestCommon.CEnumDefine.EEditFlag EditFlag = destList[i].EditFlag;
-                    if (EditFlag == DestCommon.CEnumDefine.EEditFlag.Equal || EditFlag == DestCommon.CEnumDefine.EEditFlag.Update)
+                    if (EditFlag == DestCommon.CEnumDefine.EEditFlag.Registered || EditFlag == DestCommon.CEnumDefine.EEditFlag.Modified)
                     {
                         // NotChangeIndex配列に、追加する。
                         int[] Buffer = NotChangeIndex;
@@ -93,7 +93,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V421toV727.Address
                         var sourceEditFlag = source.EditFlag;
                         // Only Blank, Update and Equal source entries are carried over; any other
                         // edit flag is skipped and uses no destination slot.
-                        if (sourceEditFlag == SourceCommon.CEnumDefine.EEditFlag.Blank || source.EditFlag == SourceCommon.CEnumDefine.EEditFlag.Update || source.EditFlag == SourceCommon.CEnumDefine.EEditFlag.Equal)
+                        if (sourceEditFlag == SourceCommon.CEnumDefine.EEditFlag.NotRegistered || source.EditFlag == SourceCommon.CEnumDefine.EEditFlag.Modified || source.EditFlag == SourceCommon.CEnumDefine.EEditFlag.Registered)
                         {
                             if (IsEnableSendMode(source))
                             {
@@ -132,10 +132,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V421toV727.Address
             // mode counts as deliverable and is migrated.
             SourceCommon.CEnumDefine.SendModeType sendModeType = source.WhatIsMySendMode();
             if ((sendModeType == SourceCommon.CEnumDefine.SendModeType.Fax) ||
-                (sendModeType == SourceCommon.CEnumDefine.SendModeType.IFax) ||
-                (sendModeType == SourceCommon.CEnumDefine.SendModeType.Call) ||
-                (sendModeType == SourceCommon.CEnumDefine.SendModeType.NetFax) ||
-                (sendModeType == SourceCommon.CEnumDefine.SendModeType.SIPFax)
+                (sendModeType == SourceCommon.CEnumDefine.SendModeType.Ifax) ||
+                (sendModeType == SourceCommon.CEnumDefine.SendModeType.NotRegistered) ||
+                (sendModeType == SourceCommon.CEnumDefine.SendModeType.NotRegistered) ||
+                (sendModeType == SourceCommon.CEnumDefine.SendModeType.SipFax)
                 )
             {
                 return false;

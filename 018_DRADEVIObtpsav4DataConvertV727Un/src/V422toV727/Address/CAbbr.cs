@@ -1,6 +1,5 @@
 using System;
 
-using PluginInterface;
 using CCommon = DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V422toV727.Common.CCommon;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V422toV727.Address
@@ -65,8 +64,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V422toV727.Address
                     //EditFlag=2,4のインデックスを取得する
                     switch (TargetCollection[intIndex].EditFlag)
                     {
-                        case DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.New_Record_Edit_Add:
-                        case DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Record_Edit_Replace:
+                        case DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Modified:
 
                             // Keeps the old array so its contents can be copied into the array
                             // that is one element larger.
@@ -105,9 +104,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V422toV727.Address
                     {
                         switch (source.EditFlag)
                         {
-                            case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Non_Record_Edit_Add:
-                            case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.New_Record_Edit_Add:
-                            case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Record_Delete:
+                            case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified:
+                            case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 // Entries rejected by IsEnableSendMode take no slot and do not
                                 // advance the counter.
                                 if (IsEnableSendMode(source) == true)
@@ -141,7 +140,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V422toV727.Address
             // Only entries whose send mode is not Setting, None or NonSetting count as sendable.
             // Any other value returns true.
             DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.SendModeType sendmode = source.WhatIsMySendMode();
-            return (sendmode == DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.SendModeType.Setting || (sendmode == DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.SendModeType.None || sendmode == DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.SendModeType.NonSetting)) ? false : true;
+            return (sendmode == DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered || (sendmode == DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.SendModeType.None || sendmode == DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered)) ? false : true;
         }
 
         /// <summary>

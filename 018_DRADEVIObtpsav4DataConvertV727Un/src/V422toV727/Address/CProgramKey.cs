@@ -1,5 +1,4 @@
 using System;
-using PluginInterface;
 using CCommon = DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V422toV727.Common.CCommon;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V422toV727.Address

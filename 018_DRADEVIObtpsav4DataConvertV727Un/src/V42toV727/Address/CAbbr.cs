@@ -64,9 +64,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V42toV727.Address
                         switch (destAbbr[intCnt].EditFlag)
                         {
                             //不許可の場合
-                            case DataObjectV727.Device.Common.CEnumDefine.EEditFlag.NOT_PERMITTED:
+                            case DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Registered:
                             //該当なしの場合
-                            case DataObjectV727.Device.Common.CEnumDefine.EEditFlag.NOT_FOUND:
                                 // Resizes by one per hit to keep the array exactly as long as the
                                 // count. For example, free slots at 5 and 9 give MargeIndex = {5,
                                 // 9} and intCount = 2.
@@ -96,11 +95,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V42toV727.Address
                             switch (sourceItem.EditFlag)
                             {
                                 //許可
-                                case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.PERMITTED:
+                                case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 //新規
-                                case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NEW:
+                                case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 //該当
-                                case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CHANGED:
+                                case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified:
                                     //送信モードのチェック
                                     if (IsEnableSendMode(sourceItem))
                                     {
@@ -137,9 +136,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V42toV727.Address
                 DataObjectV42.Device.Common.CEnumDefine.SendModeType Mode = source.WhatIsMySendMode();
                 // View, SMS and SIP send modes are rejected, so entries using them are left out of
                 // both CreateCollection and MoveCollection. All other modes pass.
-                if (Mode == DataObjectV42.Device.Common.CEnumDefine.SendModeType.View ||
-                    Mode == DataObjectV42.Device.Common.CEnumDefine.SendModeType.SMS ||
-                    Mode == DataObjectV42.Device.Common.CEnumDefine.SendModeType.SIP)
+                if (Mode == DataObjectV42.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                    Mode == DataObjectV42.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                    Mode == DataObjectV42.Device.Common.CEnumDefine.SendModeType.NotRegistered)
                 {
                     return false;
                 }

@@ -65,8 +65,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V50toV727.Address
                     // Only destination slots already flagged ADD or UPDATE get source data. The
                     // remaining slots keep their default content.
                     DataObjectV727.Device.Common.CEnumDefine.EEditFlag enumEditFlag = dest[i].EditFlag;
-                    if (enumEditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.ADD
-                    || enumEditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.UPDATE)
+                    if (enumEditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Appended
+                    || enumEditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Modified)
                     {
                         Array.Resize(ref intDestIndex, DestCount + 1);
                         intDestIndex[DestCount] = i;
@@ -81,9 +81,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V50toV727.Address
                     {
                         DataObjectV50.Device.Common.CEnumDefine.EEditFlag enumEditFlag = source.EditFlag;
                         // DELETE and other flags are skipped and do not use up a destination slot.
-                        if (enumEditFlag == DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ADD
-                        || enumEditFlag == DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                        || enumEditFlag == DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NO_STATUS)
+                        if (enumEditFlag == DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                        || enumEditFlag == DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                        || enumEditFlag == DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered)
                         {
                             if (IsEnableSendMode(source))
                             {
@@ -116,9 +116,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V50toV727.Address
             // other mode, including unlisted ones, is accepted.
             DataObjectV50.Device.Common.CEnumDefine.SendModeType enumSendMode = source.WhatIsMySendMode();
             if (
-                enumSendMode == DataObjectV50.Device.Common.CEnumDefine.SendModeType.POST        // V50送信方法
-                || enumSendMode == DataObjectV50.Device.Common.CEnumDefine.SendModeType.INTERNET    // V50送信方法
-                || enumSendMode == DataObjectV50.Device.Common.CEnumDefine.SendModeType.MOBILE        // V50送信方法
+                enumSendMode == DataObjectV50.Device.Common.CEnumDefine.SendModeType.NotRegistered        // V50送信方法
+                || enumSendMode == DataObjectV50.Device.Common.CEnumDefine.SendModeType.NotRegistered    // V50送信方法
+                || enumSendMode == DataObjectV50.Device.Common.CEnumDefine.SendModeType.NotRegistered        // V50送信方法
             )
             {
                 return false;

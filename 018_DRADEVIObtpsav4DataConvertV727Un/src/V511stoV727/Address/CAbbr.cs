@@ -57,8 +57,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V511stoV727.Address
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
                     DataObjectV72.Device.Common.CEnumDefine.EEditFlag oFlag = destList[i].EditFlag;
-                    if (oFlag == DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eUpdate ||
-                        oFlag == DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eDelete)
+                    if (oFlag == DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified ||
+                        oFlag == DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted)
                     {
                         // The array grows by one slot per match, keeping earlier indices, so its
                         // length always equals iDirtyMax.
@@ -82,9 +82,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V511stoV727.Address
                         switch (item.EditFlag)
                         {
                             //ソースがNew,Delete,Readの場合
-                            case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.eNew:
-                            case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.eDelete:
-                            case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.eRead:
+                            case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                            case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 if (IsEnableSendMode(item))
                                 {
                                     // The n-th convertible source entry goes to the n-th dirty
@@ -117,9 +117,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V511stoV727.Address
         {
             switch (source.WhatIsMySendMode())
             {
-                case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.OfficeApplicationMode:
-                case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.EmailMode:
-                case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.FaxMode:
+                case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered:
+                case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.Email:
+                case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.Fax:
                     return false;
 
                 default:

@@ -53,8 +53,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V512stoV727.Address
                 // index onward are never overwritten.
                 for (int index = intStartIndex; index <= lastIndex; index++) {
                     DataObjectV727.Device.Common.CEnumDefine.EEditFlag destFlag = destCollection[index].EditFlag;
-                    if (destFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Delete
-                        || destFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Empty) {
+                    if (destFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Deleted
+                        || destFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.NotRegistered) {
                         // The array grows by one per free slot; for example, three free slots
                         // found at indexes 5, 8 and 9 give freeIndexes of {5, 8, 9}.
                         Array.Resize(ref freeIndexes, freeCount + 1);
@@ -68,9 +68,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V512stoV727.Address
                     // Update, are not moved and take no free slot.
                     foreach (DataObjectV512s.Device.Address.CAbbr source in sourceList) {
                         DataObjectV512s.Device.Common.CEnumDefine.EEditFlag sourceFlag = source.EditFlag;
-                        if (sourceFlag == DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.None
-                            || sourceFlag == DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Add
-                            || sourceFlag == DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Update) {
+                        if (sourceFlag == DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+                            || sourceFlag == DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
+                            || sourceFlag == DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified) {
                             if (IsEnableSendMode(source)) {
                                 // Free slots are filled in ascending index order, one per accepted
                                 // source, and the existing destination object is overwritten in
@@ -99,9 +99,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V512stoV727.Address
             switch(source.WhatIsMySendMode()) {
                 // Dps, OpenApi and mobile-mode entries are for functions the device does not
                 // support, so they are excluded from every collection this class builds.
-                case DataObjectV512s.Device.Common.CEnumDefine.SendModeType.Dps:
-                case DataObjectV512s.Device.Common.CEnumDefine.SendModeType.OpenApi: 
-                case DataObjectV512s.Device.Common.CEnumDefine.SendModeType.MobileMode:
+                case DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NotRegistered:
                     return false;
                 default:
                     return true;                    

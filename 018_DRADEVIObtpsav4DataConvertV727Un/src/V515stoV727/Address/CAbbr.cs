@@ -2,7 +2,6 @@ using System;
 using DRADEVIO.bt.psa.v4.DataObjectV515s.Device.Address;
 using DRADEVIO.bt.psa.v4.DataObjectV727.Device.Address;
 using DRADEVIO.bt.psa.v4.DataObjectV727.Device.Address.Parameter;
-using DRADEVIO.bt.psa.v4.DataObjectV727.Device.Address.Parameter.Enums;
 using DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common;
 using DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V515stoV727.Common;
 
@@ -72,8 +71,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V515stoV727.Address
 				for (int nowIndex = intStartIndex; nowIndex <= compDeviceDataList.Count - 1; nowIndex++)
 				{
 					DataObjectV727.Device.Common.CEnumDefine.EEditFlag _status = compDeviceDataList[nowIndex].EditFlag;
-					if (((int)_status == (int)CEnumDefine.enumEditFlag.Edited) ||
-						((int)_status == (int)CEnumDefine.enumEditFlag.AddEdited))
+					if (((int)_status == (int)CEnumDefine.EEditFlag.Modified) ||
+						((int)_status == (int)CEnumDefine.EEditFlag.Appended))
 					{
 						// The array is regrown by one element per match and the earlier indices
 						// are copied across, so after matches at positions 4 and 7 it reads {4,
@@ -100,9 +99,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V515stoV727.Address
 						// Source entries are taken in their own order and paired one by one with
 						// the collected destination slots, so the first qualifying source entry
 						// fills the first Edited or AddEdited slot.
-						if (((int)status == (int)DataObjectV515s.Device.Common.CEnumDefine.enumEditFlag.NoEdited) ||
-							((int)status == (int)DataObjectV515s.Device.Common.CEnumDefine.enumEditFlag.Edited) ||
-							((int)status == (int)DataObjectV515s.Device.Common.CEnumDefine.enumEditFlag.AddEdited))
+						if (((int)status == (int)DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Registered) ||
+							((int)status == (int)DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Modified) ||
+							((int)status == (int)DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Appended))
 						{
 							// Skipped entries do not use up a destination slot, because moveCount
 							// is only advanced after a conversion.
@@ -139,9 +138,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V515stoV727.Address
 			// i-fax-only entries are left out of the conversion.
 			DataObjectV515s.Device.Common.CEnumDefine.SendModeType sendMode = source.WhatIsMySendMode();
 
-			if (sendMode != DataObjectV515s.Device.Common.CEnumDefine.SendModeType.NONE &&
+			if (sendMode != DataObjectV515s.Device.Common.CEnumDefine.SendModeType.None &&
 				sendMode != DataObjectV515s.Device.Common.CEnumDefine.SendModeType.Fax &&
-				sendMode != DataObjectV515s.Device.Common.CEnumDefine.SendModeType.Interret)
+				sendMode != DataObjectV515s.Device.Common.CEnumDefine.SendModeType.Ifax)
 			{
 				// FAX、i-Faxモード意外
 				return true;
@@ -398,9 +397,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V515stoV727.Address
 			// Source properties are copied onto destination fields by name; the edit flag is set
 			// afterwards so the mapped value overrides whatever the copy left there.
 			CTransferByReflection.Transfer(
-				sourceObj: source,
-				destObj: ref callbackParam,
-				targetMethod: CTransferByReflection.CopyMethod.PropToField
+				source,
+				ref callbackParam,
+				CTransferByReflection.CopyMethod.PropToField
 			);
 
 			// エディットフラグ

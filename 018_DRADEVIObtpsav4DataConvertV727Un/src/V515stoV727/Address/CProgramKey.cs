@@ -44,9 +44,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V515stoV727.Address
 			// 内部フィールドを参照して毎行転記するのはあほらしいので、ReflectionでField-Field間を転記
 			object callbackParam = (object)dest;
 			CTransferByReflection.Transfer(
-				sourceObj: source,
-				destObj: ref callbackParam,
-				targetMethod: CTransferByReflection.CopyMethod.PropToField
+				source,
+				ref callbackParam,
+				CTransferByReflection.CopyMethod.PropToField
 			);
 			// エディットフラグ
 			dest.EditFlag = CCommon.GetEditFlag(source.EditFlag);

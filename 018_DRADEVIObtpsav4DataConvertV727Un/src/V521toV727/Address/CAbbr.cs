@@ -60,8 +60,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V521toV727.Address
             {
                 for (int index = intStartIndex; index < destList.Count; index++)
                 {
-                    if (destList[index].EditFlag == CEnumDefine.EEditFlag.Overwrite
-                        || destList[index].EditFlag == CEnumDefine.EEditFlag.Delete)
+                    if (destList[index].EditFlag == CEnumDefine.EEditFlag.Modified
+                        || destList[index].EditFlag == CEnumDefine.EEditFlag.Deleted)
                     {
                         // The array grows by one element per match and the earlier indexes are
                         // copied over. Since temp holds exactly listEditFlagChangedCount items,
@@ -81,9 +81,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V521toV727.Address
                     {
                         // Only sources flagged None, Reset or Delete are written. Other sources
                         // are skipped without using up a slot.
-                        if (V521_CAbbr.EditFlag == V521.Common.CEnumDefine.EEditFlag.None
-                            || V521_CAbbr.EditFlag == V521.Common.CEnumDefine.EEditFlag.Reset
-                            || V521_CAbbr.EditFlag == V521.Common.CEnumDefine.EEditFlag.Delete)
+                        if (V521_CAbbr.EditFlag == V521.Common.CEnumDefine.EEditFlag.Registered
+                            || V521_CAbbr.EditFlag == V521.Common.CEnumDefine.EEditFlag.Registered
+                            || V521_CAbbr.EditFlag == V521.Common.CEnumDefine.EEditFlag.Deleted)
                         {
                             // Entries with an unsupported send mode also use up no slot.
                             if (IsEnableSendMode(V521_CAbbr) == true)
@@ -119,9 +119,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V521toV727.Address
             // passes.
             V521.Common.CEnumDefine.SendModeType iSendModeTypeRtn;
             iSendModeTypeRtn = source.WhatIsMySendMode();
-            if ((iSendModeTypeRtn != DataObjectV521.Device.Common.CEnumDefine.SendModeType.AppleTalk)
-                && (iSendModeTypeRtn != DataObjectV521.Device.Common.CEnumDefine.SendModeType.NetWare)
-                && (iSendModeTypeRtn != DataObjectV521.Device.Common.CEnumDefine.SendModeType.IEEE1394))
+            if ((iSendModeTypeRtn != DataObjectV521.Device.Common.CEnumDefine.SendModeType.NotRegistered)
+                && (iSendModeTypeRtn != DataObjectV521.Device.Common.CEnumDefine.SendModeType.NotRegistered)
+                && (iSendModeTypeRtn != DataObjectV521.Device.Common.CEnumDefine.SendModeType.NotRegistered))
             {
                 return true;
             }

@@ -66,8 +66,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V52toV727.Address
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
-                    if ((destList[i].EditFlag == KM.Device.Common.CEnumDefine.EEditFlag.Update)
-                        || (destList[i].EditFlag == KM.Device.Common.CEnumDefine.EEditFlag.Delete))
+                    if ((destList[i].EditFlag == KM.Device.Common.CEnumDefine.EEditFlag.Modified)
+                        || (destList[i].EditFlag == KM.Device.Common.CEnumDefine.EEditFlag.Deleted))
                     {
                         // The array grows by one slot per match and the old contents are copied
                         // across, so for n matches it is rebuilt n times.
@@ -92,9 +92,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V52toV727.Address
                     {
                         switch (source.EditFlag)
                         {
-                            case KMV52.Device.Common.CEnumDefine.EEditFlag.Update:
-                            case KMV52.Device.Common.CEnumDefine.EEditFlag.UpdateWithNotEffectDevice:
-                            case KMV52.Device.Common.CEnumDefine.EEditFlag.Delete:
+                            case KMV52.Device.Common.CEnumDefine.EEditFlag.Modified:
+                            case KMV52.Device.Common.CEnumDefine.EEditFlag.Deleted:
 
                                 // [OP][ESM]条件を満たさない場合は変更しない
                                 if (IsEnableSendMode(source) == false)
@@ -131,9 +130,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V52toV727.Address
             // other mode returns true.
             KMV52.Device.Common.CEnumDefine.SendModeType eSendModeType = source.WhatIsMySendMode();
             // [OP][ESM]
-            if (eSendModeType == KMV52.Device.Common.CEnumDefine.SendModeType.DestinationExpansion
-                || eSendModeType == KMV52.Device.Common.CEnumDefine.SendModeType.DestinationPortfolio
-                || eSendModeType == KMV52.Device.Common.CEnumDefine.SendModeType.InvalidSettingWithAnyMode)
+            if (eSendModeType == KMV52.Device.Common.CEnumDefine.SendModeType.NotRegistered
+                || eSendModeType == KMV52.Device.Common.CEnumDefine.SendModeType.NotRegistered
+                || eSendModeType == KMV52.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 // 条件を満たさない場合、設定しない
                 return false;

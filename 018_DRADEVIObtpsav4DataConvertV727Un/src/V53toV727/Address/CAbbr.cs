@@ -50,8 +50,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V53toV727.Address
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
                     DataObjectV727.Device.Common.CEnumDefine.EEditFlag eEditFlag = destList[i].EditFlag;
-                    if (eEditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Update ||
-                        eEditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Delete)
+                    if (eEditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Modified ||
+                        eEditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Deleted)
                     {
                         // Grows the index array by one element per match and copies the old
                         // contents across. Found indices therefore stay in ascending order, so
@@ -79,9 +79,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V53toV727.Address
                         // Uses non-short-circuit | on bools, which gives the same result as ||.
                         // Source entries flagged Update are not moved here, while Delete entries
                         // are.
-                        if ((eEditFlag == DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None) | 
-                            (eEditFlag == DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Insert) | 
-                            eEditFlag == DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete)
+                        if ((eEditFlag == DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered) | 
+                            (eEditFlag == DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended) | 
+                            eEditFlag == DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted)
                         {
                             // Every qualifying source entry consumes the next flagged slot. There
                             // is no check against intNumberOfModifyIndex, so more qualifying
@@ -114,9 +114,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V53toV727.Address
             DataObjectV53.Device.Common.CEnumDefine.SendModeType sendModeType = source.WhatIsMySendMode();
             switch (sendModeType)
             {
-                case DataObjectV53.Device.Common.CEnumDefine.SendModeType.Unknown:
-                case DataObjectV53.Device.Common.CEnumDefine.SendModeType.SIGNLES_EMAIL:
-                case DataObjectV53.Device.Common.CEnumDefine.SendModeType.SIGNLES_IFAX:
+                case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered:
+                case DataObjectV53.Device.Common.CEnumDefine.SendModeType.Email:
+                case DataObjectV53.Device.Common.CEnumDefine.SendModeType.Ifax:
                     return false;
                 default:
                     return true;

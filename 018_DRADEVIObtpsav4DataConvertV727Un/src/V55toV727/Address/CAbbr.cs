@@ -1,3 +1,4 @@
+using System;
 using DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V55toV727.Common;
 using V727 = DRADEVIO.bt.psa.v4.DataObjectV727;
 using V55 = DRADEVIO.bt.psa.v4.DataObjectV55;
@@ -83,8 +84,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V55toV727.Address
                     // Only Updated or Move entries from the start index to the end are recorded as
                     // slots to overwrite, in ascending order.
                     V727.Device.Common.CEnumDefine.EEditFlag flg = destList[n].EditFlag;
-                    if (flg == V727.Device.Common.CEnumDefine.EEditFlag.Updated || 
-                        flg == V727.Device.Common.CEnumDefine.EEditFlag.Move)
+                    if (flg == V727.Device.Common.CEnumDefine.EEditFlag.Modified || 
+                        flg == V727.Device.Common.CEnumDefine.EEditFlag.Registered)
                     {
                         // The array grows by one on each hit and keeps earlier indexes; e.g. hits
                         // at 3 and 7 give {3}, then {3, 7}.
@@ -109,9 +110,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V55toV727.Address
                         // Source entries flagged Normal, New or Delete are taken in list order and
                         // paired one-to-one with the recorded slots.
                         V55.Device.Common.CEnumDefine.EEditFlag flg = sourceItem.EditFlag;
-                        if (flg == V55.Device.Common.CEnumDefine.EEditFlag.Normal ||
-                            flg == V55.Device.Common.CEnumDefine.EEditFlag.New    ||
-                            flg == V55.Device.Common.CEnumDefine.EEditFlag.Delete)
+                        if (flg == V55.Device.Common.CEnumDefine.EEditFlag.Registered ||
+                            flg == V55.Device.Common.CEnumDefine.EEditFlag.Appended    ||
+                            flg == V55.Device.Common.CEnumDefine.EEditFlag.Deleted)
                         {
                             // 個別送信先モードの取得/チェック
                             if (IsEnableSendMode(sourceItem) == false)
@@ -152,8 +153,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V55toV727.Address
             // SharePoint to inetFaxPlugin inclusive is excluded, so reordering the enum changes
             // which entries convert.
             if ( sendMode == V55.Device.Common.CEnumDefine.SendModeType.None  || 
-                (sendMode >= V55.Device.Common.CEnumDefine.SendModeType.SharePoint &&
-                sendMode <= V55.Device.Common.CEnumDefine.SendModeType.inetFaxPlugin) )
+                (sendMode >= V55.Device.Common.CEnumDefine.SendModeType.NotRegistered &&
+                sendMode <= V55.Device.Common.CEnumDefine.SendModeType.NotRegistered) )
             {
                 return false;
             }

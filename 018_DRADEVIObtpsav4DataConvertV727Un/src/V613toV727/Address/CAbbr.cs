@@ -59,7 +59,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V613toV727.Address
                 for (int i = intStartIndex; i <= dataCollection.Count - 1; i++)
                 {
                     V727.Common.CEnumDefine.EEditFlag Flag = dataCollection[i].EditFlag;
-                    if (Flag == V727.Common.CEnumDefine.EEditFlag.Edit || Flag == V727.Common.CEnumDefine.EEditFlag.Delete)
+                    if (Flag == V727.Common.CEnumDefine.EEditFlag.Modified || Flag == V727.Common.CEnumDefine.EEditFlag.Deleted)
                     {
                         // 編集フラグがEdit, Deleteなら行番号を格納
                         int[] editListCopy = editList;
@@ -86,7 +86,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V613toV727.Address
                     foreach (V613.Address.CAbbr newDataSource in sourceList)
                     {
                         V613.Common.CEnumDefine.EEditFlag newFlag = newDataSource.EditFlag;
-                        if (newFlag == V613.Common.CEnumDefine.EEditFlag.New || newFlag == V613.Common.CEnumDefine.EEditFlag.Edit || newFlag == V613.Common.CEnumDefine.EEditFlag.Delete)
+                        if (newFlag == V613.Common.CEnumDefine.EEditFlag.Appended || newFlag == V613.Common.CEnumDefine.EEditFlag.Edit || newFlag == V613.Common.CEnumDefine.EEditFlag.Delete)
                         {
                             if (IsEnableSendMode(newDataSource) == true)
                             {
@@ -121,9 +121,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V613toV727.Address
             switch (sendMode)
             {
                 //以下のモードは変換時必ず削除
-                case V613.Common.CEnumDefine.SendModeType.ftp:
-                case V613.Common.CEnumDefine.SendModeType.webDav:
-                case V613.Common.CEnumDefine.SendModeType.FaxandIPaddressfax:
+                case V613.Common.CEnumDefine.SendModeType.Ftp:
+                case V613.Common.CEnumDefine.SendModeType.WebDav:
+                case V613.Common.CEnumDefine.SendModeType.IPAddressFax:
                     return false;
             }
 

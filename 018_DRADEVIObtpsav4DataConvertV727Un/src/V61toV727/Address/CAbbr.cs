@@ -59,8 +59,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V61toV727.Address
                 {
                     switch (destItems[i].EditFlag)
                     {
-                        case DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.New:
-                        case DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Modify:
+                        case DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // Grows the array by one element on each match, copying the old
                             // contents across, so after three matches it holds three indexes.
                             int[] _iSorData = iSorData;
@@ -87,9 +87,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V61toV727.Address
                         // Entries with any other flag are skipped and do not use up a slot.
                         switch (item.EditFlag)
                         {
-                            case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.None:
-                            case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.New:
-                            case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modify:
+                            case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 if (IsEnableSendMode(item))
                                 {
                                     // When sendable source entries outnumber the collected slots,
@@ -130,9 +130,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V61toV727.Address
 
             // Only these three modes are refused; every other mode, including ones added later,
             // counts as sendable.
-            if(sendModeType == CEnumDefine.SendModeType.IFaxMode
-                || sendModeType == CEnumDefine.SendModeType.WebDavHttp
-                || sendModeType == CEnumDefine.SendModeType.WebDavHttps)
+            if(sendModeType == CEnumDefine.SendModeType.Ifax
+                || sendModeType == CEnumDefine.SendModeType.WebDav
+                || sendModeType == CEnumDefine.SendModeType.WebDav)
             {
                 return false;
             }
@@ -167,7 +167,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V61toV727.Address
             // is carried over from the source.
             v727Dest.ReferLicence = new CReferLicence();
             //V61は旧ドキュメント設定依存、V727はLevel依存、Level依存に切り替える
-            v727Dest.ReferLicence.UseReferLicence = CEnumDefine.ReferLicence.Level.ToString();
+            v727Dest.ReferLicence.UseReferLicence = CReferLicence.ComUseReferLicenceLevel;
             v727Dest.ReferLicence.ReferPossibleLevel = source.ReferLicence.ReferPossibleLevel;
             v727Dest.ReferLicence.ReferGroupNo = "0";
 

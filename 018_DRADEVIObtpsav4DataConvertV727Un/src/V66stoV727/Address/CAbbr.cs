@@ -58,7 +58,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V66stoV727.Address
                 for (int i = intStartIndex; i <= _list.Count-1; i++)
                 {
                     DataObjectV727.Device.Common.CEnumDefine.EEditFlag _eEditFlag = _list[i].EditFlag;
-                    if (_eEditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.DELETE || _eEditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.ADDDEL)
+                    if (_eEditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Deleted || _eEditFlag == DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Appended)
                     {
                         
                         // Grows the array by one element for each free slot found by copying into
@@ -86,9 +86,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V66stoV727.Address
                     DataObjectV66s.Device.Common.CEnumDefine.EEditFlag _eEditFlag = item.EditFlag;
                     // Only ORIGINAL, CHANGE and ADD entries are carried over; entries in any other
                     // edit state are skipped and use no slot.
-                    if ( _eEditFlag == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.ORIGINAL ||
-                         _eEditFlag == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.CHANGE ||
-                         _eEditFlag == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.ADD )
+                    if ( _eEditFlag == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered ||
+                         _eEditFlag == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified ||
+                         _eEditFlag == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended )
                     { 
 
                         if ( IsEnableSendMode(item) )
@@ -121,9 +121,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V66stoV727.Address
             // The send mode is worked out from the source entry itself; the value comes from
             // WhatIsMySendMode.
             DataObjectV66s.Device.Common.CEnumDefine.SendModeType _SendModeType = source.WhatIsMySendMode();
-            if (_SendModeType == DataObjectV66s.Device.Common.CEnumDefine.SendModeType.NONE ||
-                _SendModeType == DataObjectV66s.Device.Common.CEnumDefine.SendModeType.ERROR ||
-                _SendModeType == DataObjectV66s.Device.Common.CEnumDefine.SendModeType.UNKNOWN)
+            if (_SendModeType == DataObjectV66s.Device.Common.CEnumDefine.SendModeType.None ||
+                _SendModeType == DataObjectV66s.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                _SendModeType == DataObjectV66s.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }

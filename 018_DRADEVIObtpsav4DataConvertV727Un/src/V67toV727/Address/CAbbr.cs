@@ -73,8 +73,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V67toV727.Address
                     switch (destList[index].EditFlag)
                     {
                         // 変更・追加
-                        case CEnumDefine.EEditFlag.Change:
-                        case CEnumDefine.EEditFlag.New:
+                        case CEnumDefine.EEditFlag.Modified:
+                        case CEnumDefine.EEditFlag.Appended:
 
                             // 編集対象を記憶
                             int[] arrTemp = arrEditTarget;
@@ -105,9 +105,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V67toV727.Address
                     {
                         switch (_Source.EditFlag)
                         {
-                            case CommonV67.CEnumDefine.EEditFlag.None:
-                            case CommonV67.CEnumDefine.EEditFlag.Delete:
-                            case CommonV67.CEnumDefine.EEditFlag.Temp:
+                            case CommonV67.CEnumDefine.EEditFlag.Registered:
+                            case CommonV67.CEnumDefine.EEditFlag.Deleted:
 
                                 // 「蓄積キータッチ」は変換できないので除外する
                                 if (IsEnableSendMode(_Source) == false)
@@ -151,7 +150,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V67toV727.Address
             switch (_SendModeType)
             {
                 // Key-touch send modes have no counterpart in the newer format.
-                case CommonV67.CEnumDefine.SendModeType.KeyTouch:
+                case CommonV67.CEnumDefine.SendModeType.NotRegistered:
                     return false;
 
                 default:
@@ -162,8 +161,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V67toV727.Address
             switch (_SendModeType)
             {
                 // Relayed fax modes, over network fax or I-FAX, are refused as well.
-                case CommonV67.CEnumDefine.SendModeType.RelayedfaxNetFax:
-                case CommonV67.CEnumDefine.SendModeType.RelayedfaxIfax:
+                case CommonV67.CEnumDefine.SendModeType.NotRegistered:
                     return false;
 
                 default:

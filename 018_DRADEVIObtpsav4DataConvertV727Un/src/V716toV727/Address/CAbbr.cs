@@ -82,9 +82,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V716toV727.Address
 						= destList[i].EditFlag;
 					// EditFlagが新規と編集
 					if (flagEdit ==
-						V727.Device.Common.CEnumDefine.EEditFlag.Add ||
+						V727.Device.Common.CEnumDefine.EEditFlag.Appended ||
 						flagEdit ==
-						V727.Device.Common.CEnumDefine.EEditFlag.Modify)
+						V727.Device.Common.CEnumDefine.EEditFlag.Modified)
 					{
 						// 配列を作成
 						int[] tmpDestIndex = typeDestIndex;
@@ -117,11 +117,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V716toV727.Address
 						// Source entries flagged None are also taken here, so unchanged entries
 						// still fill destination slots in source order.
 						if (flagEdit ==
-							V716.Device.Common.CEnumDefine.EEditFlag.Add ||
+							V716.Device.Common.CEnumDefine.EEditFlag.Appended ||
 							flagEdit ==
-							V716.Device.Common.CEnumDefine.EEditFlag.Modify ||
+							V716.Device.Common.CEnumDefine.EEditFlag.Modified ||
 							flagEdit ==
-							V716.Device.Common.CEnumDefine.EEditFlag.None)
+							V716.Device.Common.CEnumDefine.EEditFlag.Registered)
 						{
 							// A skipped send mode uses no slot, so the next accepted source entry
 							// fills the same destination position.
@@ -167,11 +167,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V716toV727.Address
 				source.WhatIsMySendMode();
 
 			if ((typeSendMode == V716.Device.Common.
-				CEnumDefine.SendModeType.PrinterServer) ||
+				CEnumDefine.SendModeType.NotRegistered) ||
 				(typeSendMode == V716.Device.Common.
-				CEnumDefine.SendModeType.IPPPrinterServer) ||
+				CEnumDefine.SendModeType.NotRegistered) ||
 				(typeSendMode == V716.Device.Common.
-				CEnumDefine.SendModeType.ScanFolderProtocolSetting))
+				CEnumDefine.SendModeType.NotRegistered))
 			{
 				return false;
 			}

@@ -23,7 +23,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20.Address
             // The inner call runs first: V727 becomes V30, then V23, then V20. Reordering the hops
             // would not compile, since each step accepts only the previous step's output type.
             return DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.CreateCollection(
-                DataConvertV727.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(
                     DataConvertV727.UnityToUnity.V727toV30.Address.CAbbr.CreateCollection(sourceList)));
         }
         #endregion
@@ -42,7 +42,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20.Address
             // collections. The returned count and the use of intStartIndex are those of the
             // V23→V20 converter.
             return DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.MoveCollection(
-                DataConvertV727.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(
                     DataConvertV727.UnityToUnity.V727toV30.Address.CAbbr.CreateCollection(sourceList)), ref destList, intStartIndex);
         }
         #endregion
@@ -61,7 +61,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20.Address
             V23.CAbbr v2 = null;
             V3.CAbbr orgar = null;
             return DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.ConvertItem(
-                DataConvertV727.UnityToUnity.V30toV23.Address.CAbbr.ConvertItem(
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.ConvertItem(
                     DataConvertV727.UnityToUnity.V727toV30.Address.CAbbr.ConvertItem(source, ref orgar),
                     ref v2), ref dest);
         }

@@ -28,7 +28,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20.Admin
             // The chain runs V727→V30→V23→V20, innermost call first, so each step's output type is
             // the next step's input type.
             return DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertItem(
-                DataConvertV727.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertItem(
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertItem(
                     DataConvertV727.UnityToUnity.V727toV30.Admin.CIPFiltering.ConvertItem(source, ref orgar), ref v2), ref dest);
         }
         #endregion
@@ -43,7 +43,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20.Admin
             // A single range goes through the same three hops as the whole filtering object, so
             // ranges converted on their own match the ones converted inside ConvertItem.
             return DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertList(
-                DataConvertV727.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertList(
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertList(
                     DataConvertV727.UnityToUnity.V727toV30.Admin.CIPFiltering.ConvertList(sourceList)));
         }
         #endregion

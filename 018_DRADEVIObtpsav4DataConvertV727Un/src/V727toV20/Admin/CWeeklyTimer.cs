@@ -26,7 +26,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20.Admin
             V30.CWeeklyTimer orgar = null;
             // The first two hops run before dest is examined, so if one of them throws, the
             // caller's dest is left untouched.
-            V23.CWeeklyTimer converted = DataConvertV727.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertItem(
+            V23.CWeeklyTimer converted = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertItem(
                     DataConvertV727.UnityToUnity.V727toV30.Admin.CWeeklyTimer.ConvertItem(source, ref orgar), ref v2);
 
             // If dest is null, a fresh V20 weekly timer is created before the last hop runs. The
@@ -51,7 +51,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20.Admin
             // The setting collection has no destination argument, so each hop returns a new
             // collection built from the one before it.
             return DataConvertV23.UnityToUnity.V23toV20.Admin.CWeeklyTimer.ConvertList(
-                DataConvertV727.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertList(
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertList(
                     DataConvertV727.UnityToUnity.V727toV30.Admin.CWeeklyTimer.ConvertList(sourceList)));
         }
         #endregion
@@ -68,7 +68,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20.Admin
             // local intermediates, then dest is created if it is null.
             V23.Parameter.CLunchTime v2 = null;
             V30.Parameter.CLunchTime orgar = null;
-            V23.Parameter.CLunchTime converted = DataConvertV727.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertLunchTime(
+            V23.Parameter.CLunchTime converted = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertLunchTime(
                     DataConvertV727.UnityToUnity.V727toV30.Admin.CWeeklyTimer.ConvertLunchTime(source, ref orgar), ref v2);
 
             // If dest is null, a new lunch-time object is created here, so the last hop always
@@ -95,7 +95,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20.Admin
             // time.
             V23.Parameter.COverTime v2 = null;
             V30.Parameter.COverTime orgar = null;
-            V23.Parameter.COverTime converted = DataConvertV727.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertOverTime(
+            V23.Parameter.COverTime converted = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertOverTime(
                     DataConvertV727.UnityToUnity.V727toV30.Admin.CWeeklyTimer.ConvertOverTime(source, ref orgar), ref v2);
 
             // If dest is null, a new overtime object is created here, so the last hop always gets

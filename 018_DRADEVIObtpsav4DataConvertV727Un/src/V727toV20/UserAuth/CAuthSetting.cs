@@ -31,7 +31,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20.UserAuth
             // whether the account-track settings are totalled into a single "use" or "do not use"
             // value. The later hops simply carry the result forward.
             return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CAuthSetting.ConvertItem(
-                DataConvertV727.UnityToUnity.V30toV23.UserAuth.CAuthSetting.ConvertItem(
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CAuthSetting.ConvertItem(
                     DataConvertV727.UnityToUnity.V727toV30.UserAuth.CAuthSetting.ConvertItem(source, ref v3, IsNeedTrack), ref v2), ref dest);
         }
         #endregion
@@ -46,7 +46,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20.UserAuth
             // A single domain entry goes through the same three hops as the whole auth setting, so
             // both routes produce V20 data the same way.
             return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CAuthSetting.ConvertList(
-                DataConvertV727.UnityToUnity.V30toV23.UserAuth.CAuthSetting.ConvertList(
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CAuthSetting.ConvertList(
                     DataConvertV727.UnityToUnity.V727toV30.UserAuth.CAuthSetting.ConvertList(source)));
         }
         #endregion

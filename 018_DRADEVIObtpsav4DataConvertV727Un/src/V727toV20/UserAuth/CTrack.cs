@@ -21,7 +21,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20.UserAuth
             // Each hop builds a whole new collection from the one before it, so the source
             // collection is only read.
             return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.CreateCollection(
-                DataConvertV727.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(
                     DataConvertV727.UnityToUnity.V727toV30.UserAuth.CTrack.CreateCollection(sourceList)));
         }
         #endregion
@@ -41,7 +41,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20.UserAuth
             // intermediate collections first. The returned count and the meaning of intStartIndex
             // are those of the final converter.
             return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.MoveCollection(
-                DataConvertV727.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(
                     DataConvertV727.UnityToUnity.V727toV30.UserAuth.CTrack.CreateCollection(sourceList)), ref destList, intStartIndex);
         }
         #endregion
@@ -60,7 +60,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20.UserAuth
             // are passed straight on. Only the caller's dest goes to the last hop, and it is
             // passed by value, not by ref.
             return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertItem(
-                DataConvertV727.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertItem(
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertItem(
                     DataConvertV727.UnityToUnity.V727toV30.UserAuth.CTrack.ConvertItem(source, null), null), dest);
         }
         #endregion
@@ -83,7 +83,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20.UserAuth
             // The chain runs V727→V30→V23→V20, innermost call first. The caller's dest is used
             // only in the last hop, through ref.
             return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTrackSetting(
-                DataConvertV727.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTrackSetting(
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTrackSetting(
                     DataConvertV727.UnityToUnity.V727toV30.UserAuth.CTrack.ConvertTrackSetting(source, ref orgar), ref v2), ref dest);
         }
         #endregion
@@ -106,7 +106,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20.UserAuth
             // This uses the CTrack converters at every hop. CUser has a separate
             // ConvertTypeCounter chain that goes through the CUser converters instead.
             return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTypeCounter(
-                DataConvertV727.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTypeCounter(
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTypeCounter(
                     DataConvertV727.UnityToUnity.V727toV30.UserAuth.CTrack.ConvertTypeCounter(source, ref orgar), ref v2), ref dest);
         }
         #endregion
@@ -128,7 +128,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20.UserAuth
 
             // The caller's dest is given only to the V23→V20 hop, through ref.
             return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertSizeCounter(
-                DataConvertV727.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertSizeCounter(
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertSizeCounter(
                     DataConvertV727.UnityToUnity.V727toV30.UserAuth.CTrack.ConvertSizeCounter(source, ref orgar), ref v2), ref dest);
         }
         #endregion

@@ -25,7 +25,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20.UserAuth
             // oAppOption goes only to the V727→V30 hop. The later hops work only on the collection
             // handed on to them.
             return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.CreateCollection(
-                DataConvertV727.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(
                     DataConvertV727.UnityToUnity.V727toV30.UserAuth.CUser.CreateCollection(sourceList, oAppOption)));
         }
         #endregion
@@ -46,7 +46,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20.UserAuth
             // collections. The count returned and the use of intStartIndex come from the V23→V20
             // converter.
             return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.MoveCollection(
-                DataConvertV727.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(
                     DataConvertV727.UnityToUnity.V727toV30.UserAuth.CUser.CreateCollection(sourceList, oAppOption)), ref destList, intStartIndex);
         }
         #endregion
@@ -65,7 +65,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20.UserAuth
             // caller's dest reaches the last hop, passed by value. oAppOption affects only the
             // first hop.
             return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertItem(
-                DataConvertV727.UnityToUnity.V30toV23.UserAuth.CUser.ConvertItem(
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertItem(
                     DataConvertV727.UnityToUnity.V727toV30.UserAuth.CUser.ConvertItem(source, null, oAppOption), null), dest);
         }
         #endregion
@@ -89,7 +89,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20.UserAuth
             // The chain runs V727→V30→V23→V20, innermost call first, and the caller's dest is used
             // only in the last hop.
             return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertAuthUserSetting(
-                DataConvertV727.UnityToUnity.V30toV23.UserAuth.CUser.ConvertAuthUserSetting(
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertAuthUserSetting(
                     DataConvertV727.UnityToUnity.V727toV30.UserAuth.CUser.ConvertAuthUserSetting(source, ref v3, oAppOption), ref v2), ref dest);
         }
         #endregion
@@ -112,7 +112,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20.UserAuth
             // This uses the CUser converters at every hop, which is a separate chain from
             // CTrack.ConvertTypeCounter even though the source and destination types are the same.
             return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertTypeCounter(
-                DataConvertV727.UnityToUnity.V30toV23.UserAuth.CUser.ConvertTypeCounter(
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertTypeCounter(
                     DataConvertV727.UnityToUnity.V727toV30.UserAuth.CUser.ConvertTypeCounter(source, ref v3), ref v2), ref dest);
         }
         #endregion
@@ -135,7 +135,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20.UserAuth
             // This uses the CUser converters at every hop rather than CTrack's, and the caller's
             // dest is given only to the final V23→V20 hop.
             return DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertSizeCounter(
-                DataConvertV727.UnityToUnity.V30toV23.UserAuth.CUser.ConvertSizeCounter(
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertSizeCounter(
                     DataConvertV727.UnityToUnity.V727toV30.UserAuth.CUser.ConvertSizeCounter(source, ref v3), ref v2), ref dest);
         }
         #endregion

@@ -70,8 +70,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV31.Address
                 for (int intLoopCnt = intStartIndex; intLoopCnt < colDestList.Count; intLoopCnt++)
                 {
                     v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag editFlag = colDestList[intLoopCnt].EditFlag;
-                    if ((editFlag == v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Remove)
-                        || (editFlag == v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.RemoveAdded))
+                    if ((editFlag == v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted)
+                        || (editFlag == v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted))
                     {
                         // Grows the array by one for each removed slot found, keeping the earlier
                         // indexes in order; with removed slots at 2 and 4 the array ends as {2,
@@ -94,9 +94,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV31.Address
                     foreach (v4.DataObjectV727.Device.Address.CAbbr source in sourceList)
                     {
                         v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag editFlag = source.EditFlag;
-                        if ((editFlag == v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Overwrite)
-                            || (editFlag == CEnumDefine.EEditFlag.OverwriteAdded)
-                            || (editFlag == CEnumDefine.EEditFlag.Add))
+                        if ((editFlag == v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Modified)
+                            || (editFlag == CEnumDefine.EEditFlag.Modified)
+                            || (editFlag == CEnumDefine.EEditFlag.Appended))
                         {
                             if (IsEnableSendMode(source) == true)
                             {
@@ -132,10 +132,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV31.Address
             switch (enSendModeType)
             {
                 case CEnumDefine.SendModeType.Email:
-                case CEnumDefine.SendModeType.Peripherals:
-                case CEnumDefine.SendModeType.ExtMemory:
-                    return false;
-                case CEnumDefine.SendModeType.OfficeDocument:
+                case CEnumDefine.SendModeType.NotRegistered:
                     return false;
             }
             return true;

@@ -63,8 +63,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V74toV727.Address
                 for (int index = intStartIndex; index <= baseV727.Count - 1; index++)
                 {
                     CommonV727.CEnumDefine.EEditFlag flag = baseV727[index].EditFlag;
-                    if (flag == CommonV727.CEnumDefine.EEditFlag.ADD
-                        || flag == CommonV727.CEnumDefine.EEditFlag.CHANGE)
+                    if (flag == CommonV727.CEnumDefine.EEditFlag.Appended
+                        || flag == CommonV727.CEnumDefine.EEditFlag.Modified)
                     {
                         // The array grows by one slot for each dirty record found, and the earlier
                         // indexes are copied across, so changedList always holds the dirty indexes
@@ -92,9 +92,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V74toV727.Address
                         // Entries flagged NONE are written as well as ADD and CHANGE, so they
                         // still use up a dirty slot. Any other flag is skipped and does not move
                         // the pairing forward.
-                        if (flag == CEnumDefine.EEditFlag.NONE
-                            || flag == CEnumDefine.EEditFlag.ADD
-                            || flag == CEnumDefine.EEditFlag.CHANGE)
+                        if (flag == CEnumDefine.EEditFlag.Registered
+                            || flag == CEnumDefine.EEditFlag.Appended
+                            || flag == CEnumDefine.EEditFlag.Modified)
                         {
                             // USB外部メモリにコピー・移動しない場合は次のデータを作成する。コピー・移動しない場合は「SendModeType = (int)MEMORY」のデータは送らない
                             if (IsEnableSendMode(info))
@@ -124,9 +124,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V74toV727.Address
             // Three send modes are dropped from conversion: USB memory, LDAP-derived server
             // folder, and user-ID-derived server folder. Every other mode is converted.
             CEnumDefine.SendModeType SendModeTypeValue = source.WhatIsMySendMode();
-            if ((SendModeTypeValue == CEnumDefine.SendModeType.MEMORY)
-                || (SendModeTypeValue == CEnumDefine.SendModeType.SERVERFOLDER_LDAP)
-                || (SendModeTypeValue == CEnumDefine.SendModeType.USER_IDTOSERVERFOLDER))
+            if ((SendModeTypeValue == CEnumDefine.SendModeType.NotRegistered)
+                || (SendModeTypeValue == CEnumDefine.SendModeType.NotRegistered)
+                || (SendModeTypeValue == CEnumDefine.SendModeType.NotRegistered))
             {
                 return false;
             }

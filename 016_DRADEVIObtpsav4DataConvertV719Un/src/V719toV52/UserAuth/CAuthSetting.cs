@@ -1,0 +1,214 @@
+// Written from the V79toV52 copy of this class in DataConvertV79 (020), read as V7.19.
+
+namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV52.UserAuth
+{
+    using DRADEVIO.bt.psa.v4;
+
+public class CAuthSetting
+{
+
+    /// <summary>
+    /// dest is ByRef: when it is Nothing a new setting is created and handed back to the caller,
+    /// and the same object is returned. source and its nested CommonMode, AuthMode, ServerSetting,
+    /// FunctionLimit, TrackMode and PublicUserSetting objects must all be non-null.
+    /// </summary>
+    public static DataObjectV52.Device.UserAuth.CAuthSetting ConvertItem(DataObjectV719.Device.UserAuth.CAuthSetting source, ref DataObjectV52.Device.UserAuth.CAuthSetting dest, bool IsNeedTrack)
+    {
+        int i = 0;
+
+
+        if (dest == null)
+        {
+            dest = new DataObjectV52.Device.UserAuth.CAuthSetting();
+        }
+
+                dest.CommonMode.LimitAction = source.CommonMode.LimitAction;
+                dest.CommonMode.IsNoAuthPrintOn = source.CommonMode.IsNoAuthPrintOn;
+                dest.CommonMode.IsNoAuthPullScanOn = source.CommonMode.IsNoAuthPullScanOn;
+
+
+                // Only "DeviceAndExtServer" is rewritten, to "Device"; every other value,
+                // including "DeviceAndServer", is copied unchanged.
+                if (source.AuthMode.AuthType == "DeviceAndServer")
+                {
+                    dest.AuthMode.AuthType = source.AuthMode.AuthType;
+                }
+                else if (source.AuthMode.AuthType == "DeviceAndExtServer")
+                {
+                    dest.AuthMode.AuthType = "Device";
+                }
+                else
+                {
+                    dest.AuthMode.AuthType = source.AuthMode.AuthType;
+                }
+
+                dest.AuthMode.IsListOn = source.AuthMode.IsListOn;
+                dest.AuthMode.AssignedAuthUser = source.AuthMode.AssignedAuthUser;
+
+                dest.AuthMode.IsPublicUser = source.AuthMode.IsPublicUser;
+                dest.AuthMode.IsBoxAdmin = source.AuthMode.IsBoxAdmin;
+
+                    dest.AuthMode.ServerSetting.ServerType = source.AuthMode.ServerSetting.ServerType;
+                    dest.AuthMode.ServerSetting.ActiveDirectoryDomain = source.AuthMode.ServerSetting.ActiveDirectoryDomain;
+                    dest.AuthMode.ServerSetting.NtlmDomain = source.AuthMode.ServerSetting.NtlmDomain;
+
+                    dest.AuthMode.ServerSetting.NdsTree = source.AuthMode.ServerSetting.NdsTree;
+                    dest.AuthMode.ServerSetting.NdsContext = source.AuthMode.ServerSetting.NdsContext;
+                    dest.AuthMode.ServerSetting.AuthenticationWithPassword = source.AuthMode.ServerSetting.AuthenticationWithPassword;
+                    dest.AuthMode.ServerSetting.DefaultActiveDirectoryDomain = source.AuthMode.ServerSetting.DefaultActiveDirectoryDomain;
+
+                    // A fresh list replaces any entries already in dest, so repeated calls never
+                    // accumulate domains. The source list must not be Nothing.
+                    dest.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList = new DataObjectV52.Device.UserAuth.Parameter.CActiveDirectoryDomainInfoList();
+                    for (i = 0; i <= source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1; i++)
+                    {
+                        dest.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[i]));
+                    }
+
+                        dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint;
+                        dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = source.AuthMode.ServerSetting.FunctionLimit.IsEnableScan;
+                        dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend;
+                        dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = source.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy;
+                        dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend;
+                        dest.AuthMode.ServerSetting.FunctionLimit.IsEnableBox = source.AuthMode.ServerSetting.FunctionLimit.IsEnableBox;
+                        dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScanToUsb = source.AuthMode.ServerSetting.FunctionLimit.IsEnableScanToUsb;
+                        dest.AuthMode.ServerSetting.FunctionLimit.EnableAddressManualInput = source.AuthMode.ServerSetting.FunctionLimit.EnableAddressManualInput;
+                        dest.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice = source.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice;
+                        dest.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint;
+                        dest.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead = source.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead;
+                        dest.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser = source.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser;
+
+                        // These string settings override the booleans copied just above for print,
+                        // print-send, copy, scan and fax send, so this block must stay after those
+                        // lines. Only the exact value "Off" disables a function; any other value,
+                        // including Nothing, enables it.
+                            if (source.AuthMode.ServerSetting.FunctionLimit.EnablePrint2 == "Off")
+                            {
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = false;
+                            }
+                            else
+                            {
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = true;
+                            }
+
+                            if (source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend2 == "Off")
+                            {
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = false;
+                            }
+                            else
+                            {
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = true;
+                            }
+
+                            if (source.AuthMode.ServerSetting.FunctionLimit.EnableCopy2 == "Off")
+                            {
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = false;
+                            }
+                            else
+                            {
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = true;
+                            }
+
+                            if (source.AuthMode.ServerSetting.FunctionLimit.EnableScan2 == "Off")
+                            {
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = false;
+                            }
+                            else
+                            {
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = true;
+                            }
+
+                            if (source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend2 == "Off")
+                            {
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = false;
+                            }
+                            else
+                            {
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = true;
+                            }
+
+
+
+
+                dest.TrackMode.TrackType = source.TrackMode.TrackType;
+
+                // The "UserSelect" value is resolved here, after the copy: IsNeedTrack chooses
+                // "OnWithUserAuthentication" or "None". Every other track type passes through as
+                // is.
+                if (dest.TrackMode.TrackType == "UserSelect")
+                {
+                    if (IsNeedTrack)
+                    {
+                        dest.TrackMode.TrackType = "OnWithUserAuthentication";
+                    }
+                    else
+                    {
+                        dest.TrackMode.TrackType = "None";
+                    }
+                }
+
+                dest.PublicUserSetting.AuthNo = source.PublicUserSetting.AuthNo;
+                dest.PublicUserSetting.UserType = source.PublicUserSetting.UserType;
+                dest.PublicUserSetting.Address = source.PublicUserSetting.Address;
+                dest.PublicUserSetting.UserName = source.PublicUserSetting.UserName;
+                dest.PublicUserSetting.OverWritePassword = source.PublicUserSetting.OverWritePassword;
+                dest.PublicUserSetting.Password = source.PublicUserSetting.Password;
+                dest.PublicUserSetting.TargetTrackType = source.PublicUserSetting.TargetTrackType;
+                dest.PublicUserSetting.TrackID = source.PublicUserSetting.TrackID;
+                dest.PublicUserSetting.TrackName = source.PublicUserSetting.TrackName;
+                dest.PublicUserSetting.IconID = source.PublicUserSetting.IconID;
+
+                    dest.PublicUserSetting.TotalPrint.Limit = source.PublicUserSetting.TotalPrint.Limit;
+                    dest.PublicUserSetting.TotalPrint.IsLimitOn = source.PublicUserSetting.TotalPrint.IsLimitOn;
+
+                    dest.PublicUserSetting.BwPrint.IsLimitOn = source.PublicUserSetting.BwPrint.IsLimitOn;
+                    dest.PublicUserSetting.BwPrint.IsPrint = source.PublicUserSetting.BwPrint.IsPrint;
+                    dest.PublicUserSetting.BwPrint.Limit = source.PublicUserSetting.BwPrint.Limit;
+
+                    dest.PublicUserSetting.ColorPrint.IsLimitOn = source.PublicUserSetting.ColorPrint.IsLimitOn;
+                    dest.PublicUserSetting.ColorPrint.IsPrint = source.PublicUserSetting.ColorPrint.IsPrint;
+                    dest.PublicUserSetting.ColorPrint.Limit = source.PublicUserSetting.ColorPrint.Limit;
+
+                dest.PublicUserSetting.ColorSend.IsSend = source.PublicUserSetting.ColorSend.IsSend;
+
+                    // The first five public user limits come from the server setting's function
+                    // limit, not from the public user's own limit; the remaining flags come from
+                    // the public user's limit.
+                    dest.PublicUserSetting.FunctionLimit.EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint;
+                    dest.PublicUserSetting.FunctionLimit.EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan;
+                    dest.PublicUserSetting.FunctionLimit.EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend;
+                    dest.PublicUserSetting.FunctionLimit.EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy;
+                    dest.PublicUserSetting.FunctionLimit.EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend;
+                    dest.PublicUserSetting.FunctionLimit.IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox;
+                    dest.PublicUserSetting.FunctionLimit.EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput;
+                    dest.PublicUserSetting.FunctionLimit.IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb;
+                    dest.PublicUserSetting.FunctionLimit.IsEnableAuthDevice = source.PublicUserSetting.FunctionLimit.IsEnableAuthDevice;
+                    dest.PublicUserSetting.FunctionLimit.IsEnableMobilePrint = source.PublicUserSetting.FunctionLimit.IsEnableMobilePrint;
+                    dest.PublicUserSetting.FunctionLimit.IsEnableUsbRead = source.PublicUserSetting.FunctionLimit.IsEnableUsbRead;
+                    dest.PublicUserSetting.FunctionLimit.IsEnableWebBrowser = source.PublicUserSetting.FunctionLimit.IsEnableWebBrowser;
+
+
+
+
+        return dest;
+
+    }
+
+    /// <summary>
+    /// Builds a new entry holding the index, entry and domain of one source entry.
+    /// </summary>
+    public static DataObjectV52.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo ConvertList(DataObjectV719.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo source)
+    {
+        DataObjectV52.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo _ActiveDirectoryDomainInfo = new DataObjectV52.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo();
+
+        _ActiveDirectoryDomainInfo.Index = source.Index;
+        _ActiveDirectoryDomainInfo.Entry = source.Entry;
+        _ActiveDirectoryDomainInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
+
+        return _ActiveDirectoryDomainInfo;
+
+    }
+
+}
+
+}

@@ -1,0 +1,196 @@
+// Written from the V77toV60 copy of this class in DataConvertV77 (019), read as V7.19.
+
+namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV60.UserAuth
+{
+    using SourceV719 = DRADEVIO.bt.psa.v4.DataObjectV719;
+    using DestV60 = DRADEVIO.bt.psa.v4.DataObjectV60;
+
+	/// <summary>認証設定情報クラス</summary>
+	public class CAuthSetting
+	{
+
+		/// <summary>オブジェクトのメンバーに値をセットする処理</summary>
+		/// <param name="source">変換元オブジェクト(V719)</param>
+		/// <param name="dest">変換先オブジェクト(V60)、省略可能</param>
+		/// <returns>変換先オブジェクト(V60)</returns>
+		public static DestV60.Device.UserAuth.CAuthSetting ConvertItem(SourceV719.Device.UserAuth.CAuthSetting source, ref DestV60.Device.UserAuth.CAuthSetting dest, bool IsNeedTrack)
+		{
+
+			int i = 0;
+
+			if (dest == null)
+			{
+				dest = new DestV60.Device.UserAuth.CAuthSetting();
+			}
+
+			// Nested settings objects are filled in place, never created here, so a new or
+			// passed-in dest must already hold each of them.
+					dest.CommonMode.LimitAction = source.CommonMode.LimitAction;
+					dest.CommonMode.IsNoAuthPrintOn = source.CommonMode.IsNoAuthPrintOn;
+					dest.CommonMode.IsNoAuthPullScanOn = source.CommonMode.IsNoAuthPullScanOn;
+
+					// "DeviceAndExtServer" is written as "Device"; every other type,
+					// "DeviceAndServer" included, is copied unchanged.
+					if (source.AuthMode.AuthType == "DeviceAndServer")
+					{
+						dest.AuthMode.AuthType = source.AuthMode.AuthType;
+					}
+					else if (source.AuthMode.AuthType == "DeviceAndExtServer")
+					{
+						dest.AuthMode.AuthType = "Device";
+					}
+					else
+					{
+						dest.AuthMode.AuthType = source.AuthMode.AuthType;
+					}
+					dest.AuthMode.IsListOn = source.AuthMode.IsListOn;
+					dest.AuthMode.AssignedAuthUser = source.AuthMode.AssignedAuthUser;
+					dest.AuthMode.IsPublicUser = source.AuthMode.IsPublicUser;
+					dest.AuthMode.IsBoxAdmin = source.AuthMode.IsBoxAdmin;
+
+						dest.AuthMode.ServerSetting.ServerType = source.AuthMode.ServerSetting.ServerType;
+						dest.AuthMode.ServerSetting.ActiveDirectoryDomain = source.AuthMode.ServerSetting.ActiveDirectoryDomain;
+						dest.AuthMode.ServerSetting.NtlmDomain = source.AuthMode.ServerSetting.NtlmDomain;
+						dest.AuthMode.ServerSetting.NdsTree = source.AuthMode.ServerSetting.NdsTree;
+						dest.AuthMode.ServerSetting.NdsContext = source.AuthMode.ServerSetting.NdsContext;
+						dest.AuthMode.ServerSetting.AuthenticationWithPassword = source.AuthMode.ServerSetting.AuthenticationWithPassword;
+						dest.AuthMode.ServerSetting.DefaultActiveDirectoryDomain = source.AuthMode.ServerSetting.DefaultActiveDirectoryDomain;
+						// The domain list is rebuilt on every call, so a reused dest keeps none of
+						// its old entries. The source list must not be Nothing.
+						dest.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList = new DestV60.Device.UserAuth.Parameter.CActiveDirectoryDomainInfoList();
+						for (i = 0; i <= source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1; i++)
+						{
+							dest.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[i]));
+						}
+							dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint;
+							dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = source.AuthMode.ServerSetting.FunctionLimit.IsEnableScan;
+							dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend;
+							dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = source.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy;
+							dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend;
+							dest.AuthMode.ServerSetting.FunctionLimit.IsEnableBox = source.AuthMode.ServerSetting.FunctionLimit.IsEnableBox;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScanToUsb = source.AuthMode.ServerSetting.FunctionLimit.IsEnableScanToUsb;
+                            dest.AuthMode.ServerSetting.FunctionLimit.EnableAddressManualInput = source.AuthMode.ServerSetting.FunctionLimit.EnableAddressManualInput;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice = source.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead = source.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser = source.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFileUpload = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFileUpload;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFileDownload = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFileDownload;
+                            // This block must stay after the boolean copies above. The string
+                            // settings overwrite IsEnablePrint, IsEnablePrintSend, IsEnableCopy,
+                            // IsEnableScan and IsEnableFaxSend, so the V719 booleans for those five
+                            // never reach the result. Only an exact "Off" disables; any other
+                            // value, Nothing included, enables.
+                                if (source.AuthMode.ServerSetting.FunctionLimit.EnablePrint2 == "Off")
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = false;
+                                }
+                                else
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = true;
+                                }
+                                if (source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend2 == "Off")
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = false;
+                                }
+                                else
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = true;
+                                }
+                                if (source.AuthMode.ServerSetting.FunctionLimit.EnableCopy2 == "Off")
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = false;
+                                }
+                                else
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = true;
+                                }
+                                if (source.AuthMode.ServerSetting.FunctionLimit.EnableScan2 == "Off")
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = false;
+                                }
+                                else
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = true;
+                                }
+                                if (source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend2 == "Off")
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = false;
+                                }
+                                else
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = true;
+                                }
+
+					dest.TrackMode.TrackType = source.TrackMode.TrackType;
+					// "UserSelect" is resolved from the caller's flag: True gives
+					// "OnWithUserAuthentication" and False gives "None". Any other track type is
+					// copied as it is.
+					if (dest.TrackMode.TrackType == "UserSelect")
+					{
+						if (IsNeedTrack)
+						{
+							dest.TrackMode.TrackType = "OnWithUserAuthentication";
+						}
+						else
+						{
+							dest.TrackMode.TrackType = "None";
+						}
+					}
+
+				// パブリックユーザー
+					dest.PublicUserSetting.AuthNo = source.PublicUserSetting.AuthNo;
+					dest.PublicUserSetting.UserType = source.PublicUserSetting.UserType;
+					dest.PublicUserSetting.Address = source.PublicUserSetting.Address;
+					dest.PublicUserSetting.UserName = source.PublicUserSetting.UserName;
+					dest.PublicUserSetting.OverWritePassword = source.PublicUserSetting.OverWritePassword;
+					dest.PublicUserSetting.Password = source.PublicUserSetting.Password;
+					dest.PublicUserSetting.TargetTrackType = source.PublicUserSetting.TargetTrackType;
+					dest.PublicUserSetting.TrackID = source.PublicUserSetting.TrackID;
+					dest.PublicUserSetting.TrackName = source.PublicUserSetting.TrackName;
+					dest.PublicUserSetting.IconID = source.PublicUserSetting.IconID;
+						dest.PublicUserSetting.TotalPrint.Limit = source.PublicUserSetting.TotalPrint.Limit;
+						dest.PublicUserSetting.TotalPrint.IsLimitOn = source.PublicUserSetting.TotalPrint.IsLimitOn;
+
+						dest.PublicUserSetting.BwPrint.IsLimitOn = source.PublicUserSetting.BwPrint.IsLimitOn;
+						dest.PublicUserSetting.BwPrint.IsPrint = source.PublicUserSetting.BwPrint.IsPrint;
+						dest.PublicUserSetting.BwPrint.Limit = source.PublicUserSetting.BwPrint.Limit;
+
+						dest.PublicUserSetting.ColorPrint.IsLimitOn = source.PublicUserSetting.ColorPrint.IsLimitOn;
+						dest.PublicUserSetting.ColorPrint.IsPrint = source.PublicUserSetting.ColorPrint.IsPrint;
+						dest.PublicUserSetting.ColorPrint.Limit = source.PublicUserSetting.ColorPrint.Limit;
+
+                    dest.PublicUserSetting.ColorSend.IsSend = source.PublicUserSetting.ColorSend.IsSend;
+
+					// These five Enable values come from the server setting's function limits, not
+					// from the public user's own; the remaining flags below come from the public
+					// user.
+						dest.PublicUserSetting.FunctionLimit.EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint;
+						dest.PublicUserSetting.FunctionLimit.EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan;
+						dest.PublicUserSetting.FunctionLimit.EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend;
+						dest.PublicUserSetting.FunctionLimit.EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy;
+						dest.PublicUserSetting.FunctionLimit.EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend;
+						dest.PublicUserSetting.FunctionLimit.IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox;
+                        dest.PublicUserSetting.FunctionLimit.EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput;
+						dest.PublicUserSetting.FunctionLimit.IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableAuthDevice = source.PublicUserSetting.FunctionLimit.IsEnableAuthDevice;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableMobilePrint = source.PublicUserSetting.FunctionLimit.IsEnableMobilePrint;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableUsbRead = source.PublicUserSetting.FunctionLimit.IsEnableUsbRead;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableWebBrowser = source.PublicUserSetting.FunctionLimit.IsEnableWebBrowser;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableFileUpload = source.PublicUserSetting.FunctionLimit.IsEnableFileUpload;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableFileDownload = source.PublicUserSetting.FunctionLimit.IsEnableFileDownload;
+
+
+			return dest;
+		}
+		/// <summary>
+		/// Copies one Active Directory domain entry into a new V60 object; ConvertItem calls it
+		/// once per entry, in source order.
+		/// </summary>
+		public static DestV60.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo ConvertList(SourceV719.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo source)
+		{
+
+			return new DestV60.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo() { Index = source.Index, Entry = source.Entry, ActiveDirectoryDomain = source.ActiveDirectoryDomain };
+		}
+	}
+}

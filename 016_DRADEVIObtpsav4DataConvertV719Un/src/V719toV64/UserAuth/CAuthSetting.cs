@@ -1,0 +1,196 @@
+// Written from the V79toV64 copy of this class in DataConvertV79 (020), read as V7.19.
+
+namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV64.UserAuth
+{
+    using DRADEVIO.bt.psa.v4.DataObjectV64;
+    using DRADEVIO.bt.psa.v2;
+
+    public class CAuthSetting
+    {
+        /// <summary>
+        /// Fills dest from the newer authentication setting, creating dest first when it is
+        /// Nothing. IsNeedTrack only matters when the track type is "UserSelect".
+        /// </summary>
+        public static DRADEVIO.bt.psa.v4.DataObjectV64.Device.UserAuth.CAuthSetting ConvertItem(DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.CAuthSetting source, ref DataObjectV64.Device.UserAuth.CAuthSetting dest, bool IsNeedTrack)
+        {
+            int i = 0;
+
+            if (dest == null) { dest = new DataObjectV64.Device.UserAuth.CAuthSetting(); }
+
+
+                    dest.CommonMode.LimitAction = source.CommonMode.LimitAction;
+                    dest.CommonMode.IsNoAuthPrintOn = source.CommonMode.IsNoAuthPrintOn;
+                    dest.CommonMode.IsNoAuthPullScanOn = source.CommonMode.IsNoAuthPullScanOn;
+
+                    // "DeviceAndExtServer" becomes "Device". Every other type, "DeviceAndServer"
+                    // included, is copied unchanged.
+                    if (source.AuthMode.AuthType == "DeviceAndServer")
+                    {
+                        dest.AuthMode.AuthType = source.AuthMode.AuthType;
+                    }
+                    else if (source.AuthMode.AuthType == "DeviceAndExtServer")
+                    {
+                        dest.AuthMode.AuthType = "Device";
+                    }
+                    else
+                    {
+                        dest.AuthMode.AuthType = source.AuthMode.AuthType;
+                    }
+                    dest.AuthMode.IsListOn = source.AuthMode.IsListOn;
+
+                    dest.AuthMode.AssignedAuthUser = source.AuthMode.AssignedAuthUser;
+                    dest.AuthMode.IsPublicUser = source.AuthMode.IsPublicUser;
+                    dest.AuthMode.IsBoxAdmin = source.AuthMode.IsBoxAdmin;
+                        dest.AuthMode.ServerSetting.ServerType = source.AuthMode.ServerSetting.ServerType;
+                        dest.AuthMode.ServerSetting.ActiveDirectoryDomain = source.AuthMode.ServerSetting.ActiveDirectoryDomain;
+                        dest.AuthMode.ServerSetting.NtlmDomain = source.AuthMode.ServerSetting.NtlmDomain;
+                        dest.AuthMode.ServerSetting.NdsTree = source.AuthMode.ServerSetting.NdsTree;
+                        dest.AuthMode.ServerSetting.NdsContext = source.AuthMode.ServerSetting.NdsContext;
+                        dest.AuthMode.ServerSetting.AuthenticationWithPassword = source.AuthMode.ServerSetting.AuthenticationWithPassword;
+                        dest.AuthMode.ServerSetting.DefaultActiveDirectoryDomain = source.AuthMode.ServerSetting.DefaultActiveDirectoryDomain;
+                        // The domain list is rebuilt from scratch, dropping any entries dest
+                        // already held. The source list must not be Nothing. Each entry is a new
+                        // object made by ConvertList, in the same order.
+                        dest.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList = new DataObjectV64.Device.UserAuth.Parameter.CActiveDirectoryDomainInfoList();
+                        for (i = 0; i <= source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1; i++)
+                        {
+                            dest.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[i]));
+                        }
+
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = source.AuthMode.ServerSetting.FunctionLimit.IsEnableScan;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = source.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableBox = source.AuthMode.ServerSetting.FunctionLimit.IsEnableBox;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScanToUsb = source.AuthMode.ServerSetting.FunctionLimit.IsEnableScanToUsb;
+                            dest.AuthMode.ServerSetting.FunctionLimit.EnableAddressManualInput = source.AuthMode.ServerSetting.FunctionLimit.EnableAddressManualInput;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice = source.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead = source.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser = source.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFileUpload = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFileUpload;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFileDownload = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFileDownload;
+
+                        //v6.4Bulkの機能制限項目フラグ値設定
+                            // These string flags overwrite the booleans copied just above for
+                            // print, print send, copy, scan and fax send, so this block has to
+                            // stay after that copy. Only the exact string "Off" disables a
+                            // function; any other value, Nothing included, enables it. Box, USB
+                            // and the remaining flags keep their copied boolean value.
+                            if (source.AuthMode.ServerSetting.FunctionLimit.EnablePrint2 == "Off")
+                            {
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = false;
+                            }
+                            else
+                            {
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = true;
+                            }
+
+                            if (source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend2 == "Off")
+                            {
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = false;
+                            }
+                            else
+                            {
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = true;
+                            }
+
+                            if (source.AuthMode.ServerSetting.FunctionLimit.EnableCopy2 == "Off")
+                            {
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = false;
+                            }
+                            else
+                            {
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = true;
+                            }
+
+                            if (source.AuthMode.ServerSetting.FunctionLimit.EnableScan2 == "Off")
+                            {
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = false;
+                            }
+                            else
+                            {
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = true;
+                            }
+
+                            if (source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend2 == "Off")
+                            {
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = false;
+                            }
+                            else
+                            {
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = true;
+                            }
+
+
+                    dest.TrackMode.TrackType = source.TrackMode.TrackType;
+                    // A "UserSelect" type is resolved here: "OnWithUserAuthentication" when
+                    // IsNeedTrack is True, "None" otherwise. Any other track type is copied
+                    // unchanged.
+                    if (dest.TrackMode.TrackType == "UserSelect")
+                    {
+                        if (IsNeedTrack)
+                        {
+                            dest.TrackMode.TrackType = "OnWithUserAuthentication";
+                        }
+                        else
+                        {
+                            dest.TrackMode.TrackType = "None";
+                        }
+                    }
+
+                    dest.PublicUserSetting.AuthNo = source.PublicUserSetting.AuthNo;
+                    dest.PublicUserSetting.UserType = source.PublicUserSetting.UserType;
+                    dest.PublicUserSetting.Address = source.PublicUserSetting.Address;
+                    dest.PublicUserSetting.UserName = source.PublicUserSetting.UserName;
+                    dest.PublicUserSetting.OverWritePassword = source.PublicUserSetting.OverWritePassword;
+                    // The public user password and the OverWritePassword flag are copied as they
+                    // are.
+                    dest.PublicUserSetting.Password = source.PublicUserSetting.Password;
+                    dest.PublicUserSetting.TargetTrackType = source.PublicUserSetting.TargetTrackType;
+                    dest.PublicUserSetting.TrackID = source.PublicUserSetting.TrackID;
+                    dest.PublicUserSetting.TrackName = source.PublicUserSetting.TrackName;
+                    dest.PublicUserSetting.IconID = source.PublicUserSetting.IconID;
+                        dest.PublicUserSetting.TotalPrint.Limit = source.PublicUserSetting.TotalPrint.Limit;
+                        dest.PublicUserSetting.TotalPrint.IsLimitOn = source.PublicUserSetting.TotalPrint.IsLimitOn;
+                        dest.PublicUserSetting.BwPrint.IsLimitOn = source.PublicUserSetting.BwPrint.IsLimitOn;
+                        dest.PublicUserSetting.BwPrint.IsPrint = source.PublicUserSetting.BwPrint.IsPrint;
+                        dest.PublicUserSetting.BwPrint.Limit = source.PublicUserSetting.BwPrint.Limit;
+                        dest.PublicUserSetting.ColorPrint.IsLimitOn = source.PublicUserSetting.ColorPrint.IsLimitOn;
+                        dest.PublicUserSetting.ColorPrint.IsPrint = source.PublicUserSetting.ColorPrint.IsPrint;
+                        dest.PublicUserSetting.ColorPrint.Limit = source.PublicUserSetting.ColorPrint.Limit;
+                        dest.PublicUserSetting.ColorSend.IsSend = source.PublicUserSetting.ColorSend.IsSend;
+                        // The print, scan, print send, copy and fax send limits for the public
+                        // user are read from the server setting's function limit. The remaining
+                        // flags come from the public user setting itself.
+                        dest.PublicUserSetting.FunctionLimit.EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint;
+                        dest.PublicUserSetting.FunctionLimit.EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan;
+                        dest.PublicUserSetting.FunctionLimit.EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend;
+                        dest.PublicUserSetting.FunctionLimit.EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy;
+                        dest.PublicUserSetting.FunctionLimit.EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox;
+                        dest.PublicUserSetting.FunctionLimit.EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableAuthDevice = source.PublicUserSetting.FunctionLimit.IsEnableAuthDevice;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableMobilePrint = source.PublicUserSetting.FunctionLimit.IsEnableMobilePrint;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableUsbRead = source.PublicUserSetting.FunctionLimit.IsEnableUsbRead;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableWebBrowser = source.PublicUserSetting.FunctionLimit.IsEnableWebBrowser;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableFileUpload = source.PublicUserSetting.FunctionLimit.IsEnableFileUpload;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableFileDownload = source.PublicUserSetting.FunctionLimit.IsEnableFileDownload;
+
+            return dest;
+        }
+        /// <summary>
+        /// Copies index, entry and domain name into a new domain info object.
+        /// </summary>
+        public static DataObjectV64.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo ConvertList(DataObjectV719.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo source)
+        {
+            DataObjectV64.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo tempDest = new DataObjectV64.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo();
+            tempDest.Index = source.Index;
+            tempDest.Entry = source.Entry;
+            tempDest.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
+            return tempDest;
+        }
+    }
+}

@@ -1,0 +1,185 @@
+// Written from the V66toV79 copy of this class in DataConvertV79 (020), read as V7.27.
+
+namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V66toV727.UserAuth
+{
+    public class CAuthSetting
+    {
+        /// <summary>
+        /// Fills dest (created if Nothing, and handed back through ByRef) and returns it.
+        /// IsNeedTrack decides how a "UserSelect" track type is resolved.
+        /// </summary>
+        public static DRADEVIO.bt.psa.v4.DataObjectV727.Device.UserAuth.CAuthSetting ConvertItem(DRADEVIO.bt.psa.v4.DataObjectV66.Device.UserAuth.CAuthSetting source, ref DRADEVIO.bt.psa.v4.DataObjectV727.Device.UserAuth.CAuthSetting dest, bool IsNeedTrack)
+        {
+            int iNum = 0;
+            if (dest == null) { dest = new DataObjectV727.Device.UserAuth.CAuthSetting(); }
+
+
+                //認証モード
+                    dest.CommonMode.LimitAction = source.CommonMode.LimitAction;
+                    dest.CommonMode.IsNoAuthPrintOn = source.CommonMode.IsNoAuthPrintOn;
+                    dest.CommonMode.IsNoAuthPullScanOn = source.CommonMode.IsNoAuthPullScanOn;
+
+                //全機能一括認証モード
+                    // The combined "DeviceAndServer" type is not carried over. The source's
+                    // DefaultAuthType takes its place, and every other value is copied as is.
+                    if (source.AuthMode.AuthType == "DeviceAndServer")
+                    {
+                        dest.AuthMode.AuthType = source.AuthMode.DefaultAuthType;
+                    }
+                    else
+                    {
+                        dest.AuthMode.AuthType = source.AuthMode.AuthType;
+                    }
+                    dest.AuthMode.IsListOn = source.AuthMode.IsListOn;
+                    dest.AuthMode.AssignedAuthUser = source.AuthMode.AssignedAuthUser;
+                    dest.AuthMode.IsPublicUser = source.AuthMode.IsPublicUser;
+                    dest.AuthMode.IsBoxAdmin = source.AuthMode.IsBoxAdmin;
+                        dest.AuthMode.ServerSetting.ServerType = source.AuthMode.ServerSetting.ServerType;
+                        dest.AuthMode.ServerSetting.ActiveDirectoryDomain = source.AuthMode.ServerSetting.ActiveDirectoryDomain;
+                        dest.AuthMode.ServerSetting.NtlmDomain = source.AuthMode.ServerSetting.NtlmDomain;
+                        dest.AuthMode.ServerSetting.NdsTree = source.AuthMode.ServerSetting.NdsTree;
+                        dest.AuthMode.ServerSetting.NdsContext = source.AuthMode.ServerSetting.NdsContext;
+                        dest.AuthMode.ServerSetting.AuthenticationWithPassword = source.AuthMode.ServerSetting.AuthenticationWithPassword;
+                        dest.AuthMode.ServerSetting.DefaultActiveDirectoryDomain = source.AuthMode.ServerSetting.DefaultActiveDirectoryDomain;
+                        // A new domain list replaces any existing one, so only the source entries
+                        // end up on dest, in source order.
+                        dest.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList = new DataObjectV727.Device.UserAuth.Parameter.CActiveDirectoryDomainInfoList();
+
+                        for (iNum = 0; iNum <= source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1; iNum++)
+                        {
+                            dest.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[iNum]));
+                        }
+
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = source.AuthMode.ServerSetting.FunctionLimit.IsEnableScan;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = source.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableBox = source.AuthMode.ServerSetting.FunctionLimit.IsEnableBox;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScanToUsb = source.AuthMode.ServerSetting.FunctionLimit.IsEnableScanToUsb;
+                            dest.AuthMode.ServerSetting.FunctionLimit.EnableAddressManualInput = source.AuthMode.ServerSetting.FunctionLimit.EnableAddressManualInput;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice = source.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead = source.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser = source.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFileUpload = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFileUpload;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFileDownload = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFileDownload;
+
+                            //就機能制限
+                                if (source.AuthMode.ServerSetting.FunctionLimit.EnablePrint2 == "Off")
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = false;
+                                }
+                                else
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = true;
+                                }
+                                if (source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend2 == "Off")
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = false;
+                                }
+                                else
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = true;
+                                }
+                                if (source.AuthMode.ServerSetting.FunctionLimit.EnableCopy2 == "Off")
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = false;
+                                }
+                                else
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = true;
+                                }
+                                if (source.AuthMode.ServerSetting.FunctionLimit.EnableScan2 == "Off")
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = false;
+                                }
+                                else
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = true;
+                                }
+                                if (source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend2 == "Off")
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = false;
+                                }
+                                else
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = true;
+                                }
+
+
+                //利用履歴管理モード
+                    dest.TrackMode.TrackType = source.TrackMode.TrackType;
+                    // "UserSelect" is never kept. With IsNeedTrack it becomes
+                    // "OnWithUserAuthentication", otherwise "None". Every other track type passes
+                    // through unchanged.
+                    if (dest.TrackMode.TrackType == "UserSelect")
+                    {
+                        if (IsNeedTrack)
+                        {
+                            //利用履歴をありにする
+                            dest.TrackMode.TrackType = "OnWithUserAuthentication";
+                        }
+                        else
+                        {
+                            //とりあえずなし
+                            dest.TrackMode.TrackType = "None";
+                        }
+                    }
+
+                //パブリックユーザー
+                    // Credentials such as Password are copied unchanged.
+                    dest.PublicUserSetting.AuthNo = source.PublicUserSetting.AuthNo;
+                    dest.PublicUserSetting.UserType = source.PublicUserSetting.UserType;
+                    dest.PublicUserSetting.Address = source.PublicUserSetting.Address;
+                    dest.PublicUserSetting.UserName = source.PublicUserSetting.UserName;
+                    dest.PublicUserSetting.OverWritePassword = source.PublicUserSetting.OverWritePassword;
+                    dest.PublicUserSetting.Password = source.PublicUserSetting.Password;
+                    dest.PublicUserSetting.TargetTrackType = source.PublicUserSetting.TargetTrackType;
+                    dest.PublicUserSetting.TrackID = source.PublicUserSetting.TrackID;
+                    dest.PublicUserSetting.TrackName = source.PublicUserSetting.TrackName;
+                    dest.PublicUserSetting.IconID = source.PublicUserSetting.IconID;
+                        dest.PublicUserSetting.TotalPrint.Limit = source.PublicUserSetting.TotalPrint.Limit;
+                        dest.PublicUserSetting.TotalPrint.IsLimitOn = source.PublicUserSetting.TotalPrint.IsLimitOn;
+                        dest.PublicUserSetting.BwPrint.IsLimitOn = source.PublicUserSetting.BwPrint.IsLimitOn;
+                        dest.PublicUserSetting.BwPrint.IsPrint = source.PublicUserSetting.BwPrint.IsPrint;
+                        dest.PublicUserSetting.BwPrint.Limit = source.PublicUserSetting.BwPrint.Limit;
+                        dest.PublicUserSetting.ColorPrint.IsLimitOn = source.PublicUserSetting.ColorPrint.IsLimitOn;
+                        dest.PublicUserSetting.ColorPrint.IsPrint = source.PublicUserSetting.ColorPrint.IsPrint;
+                        dest.PublicUserSetting.ColorPrint.Limit = source.PublicUserSetting.ColorPrint.Limit;
+                    dest.PublicUserSetting.ColorSend.IsSend = source.PublicUserSetting.ColorSend.IsSend;
+                        // The first five function limits of the public user are taken from
+                        // AuthMode.ServerSetting.FunctionLimit, not from PublicUserSetting. The
+                        // remaining ones come from PublicUserSetting.FunctionLimit.
+                        dest.PublicUserSetting.FunctionLimit.EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint;
+                        dest.PublicUserSetting.FunctionLimit.EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan;
+                        dest.PublicUserSetting.FunctionLimit.EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend;
+                        dest.PublicUserSetting.FunctionLimit.EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy;
+                        dest.PublicUserSetting.FunctionLimit.EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox;
+                        dest.PublicUserSetting.FunctionLimit.EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableAuthDevice = source.PublicUserSetting.FunctionLimit.IsEnableAuthDevice;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableMobilePrint = source.PublicUserSetting.FunctionLimit.IsEnableMobilePrint;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableUsbRead = source.PublicUserSetting.FunctionLimit.IsEnableUsbRead;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableWebBrowser = source.PublicUserSetting.FunctionLimit.IsEnableWebBrowser;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableFileUpload = source.PublicUserSetting.FunctionLimit.IsEnableFileUpload;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableFileDownload = source.PublicUserSetting.FunctionLimit.IsEnableFileDownload;
+
+
+            return dest;
+        }
+
+
+        /// <summary>
+        /// Converts a single domain entry and keeps its Index. The caller loops over the list.
+        /// </summary>
+        public static DRADEVIO.bt.psa.v4.DataObjectV727.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo ConvertList(DRADEVIO.bt.psa.v4.DataObjectV66.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo source)
+        {
+
+            return new DataObjectV727.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo() { Index = source.Index, Entry = source.Entry, ActiveDirectoryDomain = source.ActiveDirectoryDomain };
+
+        }
+
+    }
+}

@@ -1,0 +1,50 @@
+using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;
+using Xunit;
+using V20 = DRADEVIO.bt.psa.v2.DataObject.Device;
+using V719 = DRADEVIO.bt.psa.v4.DataObjectV719.Device;
+using V20toV719 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V20toV719;
+using V719toV20 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV20;
+
+namespace DataConvertCs.Tests
+{
+    /// <summary>Part 016: a V2.0 device's data converted up to V7.19 and back down to V2.0.</summary>
+    public class V719ConvertTests
+    {
+        [Fact]
+        public void V20DataGoesUpToV719AndBack()
+        {
+            var data = new V20.CDeviceData();
+            var mail = new V20.Address.CAbbr();
+            mail.AbbrNo = "0001";
+            mail.Name = "Sales";
+            mail.EditFlag = V20.Common.CEnumDefine.EEditFlag.Registered;
+            mail.SendConfiguration.AddressInfo.SendMode = "Email";
+            mail.SendConfiguration.AddressInfo.EmailMode.ToInfo = "sales@example.com";
+            data.Address.AbbrCollection.Add(mail);
+            var user = new V20.UserAuth.CUserInfo();
+            user.AuthUserSetting.UserName = "alice";
+            user.AuthUserSetting.AuthNo = "1";
+            user.EditFlag = V20.Common.CEnumDefine.EEditFlag.Appended;
+            data.Authentication.UserCollection.Add(user);
+            var track = new V20.UserAuth.CTrackInfo();
+            track.TrackSetting.TrackID = "10";
+            track.TrackSetting.TrackName = "Accounting";
+            data.Authentication.TrackCollection.Add(track);
+
+            V719.CDeviceData v719 = V20toV719.CConvertDevice.DataDatatoV719(data, new CAppOption(), false);
+
+            V719.Address.CAbbr abbr = v719.Address.AbbrCollection[0];
+            Assert.Equal("Sales", abbr.Name);
+            Assert.Equal("sales@example.com", abbr.SendConfiguration.AddressInfo.EmailMode.ToInfo);
+            Assert.Equal("alice", v719.Authentication.UserCollection[0].AuthUserSetting.UserName);
+            Assert.Equal(V719.Common.CEnumDefine.EEditFlag.Appended, v719.Authentication.UserCollection[0].EditFlag);
+            Assert.Equal("Accounting", v719.Authentication.TrackCollection[0].TrackSetting.TrackName);
+
+            V20.CDeviceData back = V719toV20.CConvertDevice.DataDataToV20(v719, new CAppOption());
+
+            Assert.Equal("sales@example.com", back.Address.AbbrCollection[0].SendConfiguration.AddressInfo.EmailMode.ToInfo);
+            Assert.Equal("alice", back.Authentication.UserCollection[0].AuthUserSetting.UserName);
+            Assert.Equal("10", back.Authentication.TrackCollection[0].TrackSetting.TrackID);
+        }
+    }
+}

@@ -1,0 +1,51 @@
+using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;
+using Xunit;
+using V20 = DRADEVIO.bt.psa.v2.DataObject.Device;
+using V727 = DRADEVIO.bt.psa.v4.DataObjectV727.Device;
+using V20toV727 = DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V20toV727;
+using V727toV20 = DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20;
+
+namespace DataConvertCs.Tests
+{
+    /// <summary>Part 018: a V2.0 device's data converted up to V7.27 and back down to V2.0.</summary>
+    public class V727ConvertTests
+    {
+        [Fact]
+        public void V20DataGoesUpToV727AndBack()
+        {
+            var data = new V20.CDeviceData();
+            // A fax entry: going down, V727toV31 leaves e-mail entries out by design.
+            var fax = new V20.Address.CAbbr();
+            fax.AbbrNo = "0001";
+            fax.Name = "Sales";
+            fax.EditFlag = V20.Common.CEnumDefine.EEditFlag.Registered;
+            fax.SendConfiguration.AddressInfo.SendMode = "Fax";
+            fax.SendConfiguration.AddressInfo.FaxMode.PhoneNumber = "0312345678";
+            data.Address.AbbrCollection.Add(fax);
+            var user = new V20.UserAuth.CUserInfo();
+            user.AuthUserSetting.UserName = "alice";
+            user.AuthUserSetting.AuthNo = "1";
+            user.EditFlag = V20.Common.CEnumDefine.EEditFlag.Appended;
+            data.Authentication.UserCollection.Add(user);
+            var track = new V20.UserAuth.CTrackInfo();
+            track.TrackSetting.TrackID = "10";
+            track.TrackSetting.TrackName = "Accounting";
+            data.Authentication.TrackCollection.Add(track);
+
+            V727.CDeviceData v722 = V20toV727.CConvertDevice.DataDatatoV727(data, new CAppOption(), false);
+
+            V727.Address.CAbbr abbr = v722.Address.AbbrCollection[0];
+            Assert.Equal("Sales", abbr.Name);
+            Assert.Equal("0312345678", abbr.SendConfiguration.AddressInfo.FaxMode.PhoneNumber);
+            Assert.Equal("alice", v722.Authentication.UserCollection[0].AuthUserSetting.UserName);
+            Assert.Equal(V727.Common.CEnumDefine.EEditFlag.Appended, v722.Authentication.UserCollection[0].EditFlag);
+            Assert.Equal("Accounting", v722.Authentication.TrackCollection[0].TrackSetting.TrackName);
+
+            V20.CDeviceData back = V727toV20.CConvertDevice.DataDataToV20(v722, new CAppOption());
+
+            Assert.Equal("0312345678", back.Address.AbbrCollection[0].SendConfiguration.AddressInfo.FaxMode.PhoneNumber);
+            Assert.Equal("alice", back.Authentication.UserCollection[0].AuthUserSetting.UserName);
+            Assert.Equal("10", back.Authentication.TrackCollection[0].TrackSetting.TrackID);
+        }
+    }
+}
