@@ -83,6 +83,8 @@ Namespace SdkLibV34.ComSequence
 			Dim targetList As New DRADEVIO.bt.psa.v4.BackupV34.MfpData.DeviceManagement.CLoadConfigCollection
 
 			For i As Integer = 0 To sourceList.Count - 1
+				' The program passes a LoadConfig for every function; BackupV34 names fewer, and the others have no place here.
+				If Not [Enum].IsDefined(GetType(DRADEVIO.bt.psa.v4.BackupV34.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList.Item(i).FunctionKind.ToString) Then Continue For
 				Dim targetLoadConfig As New DRADEVIO.bt.psa.v4.BackupV34.MfpData.DeviceManagement.CLoadConfig
 				targetLoadConfig.FunctionKind = [Enum].Parse(GetType(DRADEVIO.bt.psa.v4.BackupV34.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList.Item(i).FunctionKind.ToString)
 				targetLoadConfig.CanOperate = sourceList.Item(i).CanOperate
