@@ -71,8 +71,8 @@ namespace DRADEVIO.OpenApiSDKv3.Outer
 				version.ProtocolVersion.Minor = short.Parse(node.SelectSingleNode("*[local-name()='Minor']").InnerText);
 				supported.Add(version);
 			}
-			opData.GetDeviceVersionInf.OpenApiVersionInf.SupportVersion = supported.ToArray();
-			opData.GetDeviceVersionInf.OpenApiVersionInf.ArraySize = (short)supported.Count;
+			opData.GetDeviceVersionInf.OpenApiVersionInf.SupportVersion.SupportVersion = supported.ToArray();
+			opData.GetDeviceVersionInf.OpenApiVersionInf.SupportVersion.ArraySize = (short)supported.Count;
 			m_SupportVersions = opData.GetDeviceVersionInf.OpenApiVersionInf;
 			XmlNode ssl = description.SelectSingleNode("//*[local-name()='OpenApiConfiguration']/*[local-name()='Ssl']");
 			XmlNode port = description.SelectSingleNode("//*[local-name()='OpenApiConfiguration']/*[local-name()='PortNo']");
@@ -485,8 +485,9 @@ namespace DRADEVIO.OpenApiSDKv3.Outer
 		/// <summary>
 		/// Sends body (an AppReq element) and returns the reply's AppRes element; null with err set
 		/// when there is no connection, the device cannot be reached, or it answers with a fault.
+		/// With attachPath, a Get message saves the file the device sends there.
 		/// </summary>
-		protected XmlElement Send(XmlElement body, ref int err)
+		protected XmlElement Send(XmlElement body, ref int err, string attachPath = null)
 		{
 			if (m_Req == null)
 			{
@@ -496,7 +497,7 @@ namespace DRADEVIO.OpenApiSDKv3.Outer
 			XmlDocument reply = new XmlDocument();
 			try
 			{
-				reply.LoadXml(m_Req.Request(body.LocalName, 0, 0, body.OuterXml));
+				reply.LoadXml((attachPath == null) ? m_Req.Request(body.LocalName, 0, 0, body.OuterXml) : m_Req.Request(body.LocalName, 0, 0, body.OuterXml, attachPath, true));
 			}
 			catch (Exception)
 			{
@@ -699,7 +700,7 @@ namespace DRADEVIO.OpenApiSDKv3.Outer
 				}
 				foreach (XmlNode node in request.SelectNodes(cmd.ParamNestArg[0, i].Replace('.', '/')))
 				{
-					node.InnerText = WireText(Enum.Parse(type, node.InnerText));
+					node.InnerText = WireText(System.Enum.Parse(type, node.InnerText));
 				}
 			}
 		}

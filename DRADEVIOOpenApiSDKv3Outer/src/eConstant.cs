@@ -22,4 +22,33 @@ namespace DRADEVIO.OpenApiSDKv3.Outer
 		/// <summary>no connection (Connect first) or no table maps the call for the device's version</summary>
 		SDK_ERR_NOT_CONNECTED = 4
 	}
+
+	/// <summary>the err of a call as the older sequences name it</summary>
+	public class Enums
+	{
+		public enum EOutCommandResult
+		{
+			/// <summary>success (SDK_ERR_OK)</summary>
+			Success = 1,
+			/// <summary>a counter limit fault the façade does not tell apart: it answers SDK_ERR_OPENAPI</summary>
+			CounterCornerError = 5
+		}
+	}
+}
+
+namespace DRADEVIO.OpenApiSDKv3.Outer.Enum
+{
+	/// <summary>
+	/// the err of a Regist_* call as the older sequences name it: RESULTREWRITED is a written entry
+	/// (SDK_ERR_OK); the others are results the façade does not tell apart and never returns
+	/// </summary>
+	public enum eComResultInfo
+	{
+		NONE = 0,
+		RESULTREWRITED = 1,
+		RESULTHISTORYREWRITED = 11,
+		RESULTHISTORYMEMORYLACK = 12,
+		RESULTMEMORYLACK = 13,
+		RESULTNOCREATE = 14
+	}
 }

@@ -39,7 +39,7 @@ namespace OpenApiOuter.Tests
 			cnInf.ComInf.ConnectVersionList.ConnectVersion[0].ProtocolVersion.Major = 3;
 			cnInf.ComInf.ConnectVersionList.ConnectVersion[0].ProtocolVersion.Minor = minor;
 			sdk.Connect(cnInf, ref opData, ref err);
-			Assert.Equal(3, opData.GetDeviceVersionInf.OpenApiVersionInf.SupportVersion[0].ProtocolVersion.Major);
+			Assert.Equal(3, opData.GetDeviceVersionInf.OpenApiVersionInf.SupportVersion.SupportVersion[0].ProtocolVersion.Major);
 			Assert.Equal(m_Device.Port, opData.ComInf.Port);
 			return sdk;
 		}

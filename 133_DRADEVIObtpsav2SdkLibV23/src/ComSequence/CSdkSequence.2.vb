@@ -5,12 +5,6 @@ Namespace ComSequence
     Partial Public Class CSdkSequence
 
 #Region "メンバー"
-        ''' <summary>
-        ''' SDKインスタンス
-        ''' </summary>
-        ''' <remarks></remarks>
-        <CLSCompliant(False)>
-        Protected m_sdk As OpenApiSDKv3.Outer.OpenApiSDKv3_KM
 
 #End Region
 #Region "プロパティ"

@@ -9,9 +9,6 @@ Namespace ComSequence
     Partial Public Class CSdkSequence
 
 #Region "メンバー"
-        ''' <summary>SDKオブジェクト</summary>
-        <CLSCompliant(False)>
-        Protected m_sdk As DRADEVIO.OpenApiSDKv3.Outer.OpenApiSDKv3_KM
 
 #End Region
 

@@ -10,11 +10,6 @@ Namespace ComSequence
 Partial Public Class CSdkSequence
 
 #Region "Constant"
-    ''' <summary>
-    ''' Sent as the backup file password with the user authentication and track reads. The logged
-    ''' copies of those requests show a mask in its place.
-    ''' </summary>
-    Protected Const BACKUP_PASSWORD As String = "CHANGEME"
 #End Region
 
 #Region "SDK Object"
@@ -573,7 +568,7 @@ Partial Public Class CSdkSequence
         ' Enum.Parse takes the number as a string. A code that is not named in eComErrorCode still
         ' parses, and ToString then gives back its digits instead of a name. For example, an
         ' undefined 9999 gives "9999".
-        Dim message As Struct.eComErrorCode = CType([Enum].Parse(GetType(Struct.eComErrorCode), errorCode.ToString), Struct.eComErrorCode)
+        Dim message As Struct.eComErrorCode = CType(System.Enum.Parse(GetType(Struct.eComErrorCode), errorCode.ToString), Struct.eComErrorCode)
 
         Return message.ToString
     End Function
@@ -825,7 +820,7 @@ Partial Public Class CSdkSequence
         Dim opData_In As New Struct.cSetAdminPermanentSettingIPData
         Dim opData_Out As New Struct.cSetAdminPermanentSettingOPData
 
-        Dim deviceAdmin As CAdmin
+        Dim deviceAdmin As Device.AdminSetting.Permanent.CAdmin
         deviceAdmin = m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Admin
         ' The model values are copied into SetAdminInf before the request is logged, so the log
         ' shows exactly what is sent.

@@ -15,9 +15,6 @@ Partial Public Class CSdkSequence
 
 #Region "member"
 
-    ''' <summary>SDKクラス</summary>
-    <CLSCompliant(False)> _
-    Protected m_sdk As Outer.OpenApiSDKv3_KM
 
 #End Region
 

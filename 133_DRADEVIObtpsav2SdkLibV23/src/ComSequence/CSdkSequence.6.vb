@@ -16,11 +16,6 @@ Namespace ComSequence
 #Region "Property"
 
 #Region "Protected Member"
-        ''' <summary>
-        ''' Every Write and Regist method below sends its request through this SDK instance.
-        ''' </summary>
-        <CLSCompliant(False)>
-        Protected m_sdk As OpenApiSDKv3_KM
 #End Region
 
 #End Region
@@ -486,22 +481,22 @@ Namespace ComSequence
                 ' Edited, Deleted, Edited and the method returns True.
                 Select Case sdkerr
                     Case 1
-                        resultAbbr.EditFlag = CEnumDefine.EEditFlag.enEdited
+                        resultAbbr.EditFlag = CEnumDefine.EEditFlag.Modified
                         ret = True
                     Case 10
-                        resultAbbr.EditFlag = CEnumDefine.EEditFlag.enDeleted
+                        resultAbbr.EditFlag = CEnumDefine.EEditFlag.Deleted
                     Case 4
-                        resultAbbr.EditFlag = CEnumDefine.EEditFlag.enDeleted
+                        resultAbbr.EditFlag = CEnumDefine.EEditFlag.Deleted
                     Case 7
-                        resultAbbr.EditFlag = CEnumDefine.EEditFlag.enDeleted
+                        resultAbbr.EditFlag = CEnumDefine.EEditFlag.Deleted
                     Case 8
-                        resultAbbr.EditFlag = CEnumDefine.EEditFlag.enDeleted
+                        resultAbbr.EditFlag = CEnumDefine.EEditFlag.Deleted
                     ' Any other code ends the run at once. The failing entry is not added to
                     ' _result, entries already added stay, and False is returned. For example,
                     ' with three entries where the second returns 5, _result holds only the first
                     ' entry and LastSdkError is 5.
                     Case Else ' 上記以外はエラー
-                        resultAbbr.EditFlag = CEnumDefine.EEditFlag.enDeleted
+                        resultAbbr.EditFlag = CEnumDefine.EEditFlag.Deleted
                         '===================================================================
                         'エラー時処理
                         '   エラー時はエラーログ出力し、STATUSに保持する

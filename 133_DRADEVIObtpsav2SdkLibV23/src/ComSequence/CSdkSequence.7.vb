@@ -11,8 +11,6 @@ Imports DRADEVIO.OpenApiSDKv3.Outer.Struct
 
 Namespace ComSequence
     Partial Public Class CSdkSequence
-        <CLSCompliant(False)>
-        Protected m_sdk As OpenApiSDKv3_KM
 
         ''' <summary>
         ''' 複数のグループアドレス帳を登録します。
@@ -116,18 +114,18 @@ Namespace ComSequence
                     Case 1 ' Result OK
                         ' The flag is set on the object returned by Copy(), not on the entry in
                         ' _GroupAbbrList.
-                        retData.EditFlag = CEnumDefine.EEditFlag.BulkSuccess
+                        retData.EditFlag = CEnumDefine.EEditFlag.Registered
                         bDiscard = True
                     Case 10 ' ジョブ競合
-                        retData.EditFlag = CEnumDefine.EEditFlag.BulkError
+                        retData.EditFlag = CEnumDefine.EEditFlag.OnError
                     Case 4 '実行不可(各種制限)
-                        retData.EditFlag = CEnumDefine.EEditFlag.BulkError
+                        retData.EditFlag = CEnumDefine.EEditFlag.OnError
                     Case 7 ' パスワードエラー
-                        retData.EditFlag = CEnumDefine.EEditFlag.BulkError
+                        retData.EditFlag = CEnumDefine.EEditFlag.OnError
                     Case 8 '（エラーレスポンスによって変わる可能性あり)
-                        retData.EditFlag = CEnumDefine.EEditFlag.BulkError
+                        retData.EditFlag = CEnumDefine.EEditFlag.OnError
                     Case Else
-                        retData.EditFlag = CEnumDefine.EEditFlag.BulkError
+                        retData.EditFlag = CEnumDefine.EEditFlag.OnError
                         LastSdkError = IntRet
                         log("RegistGroupAbbr", False, _GroupAbbrList(i).Name)
                         Return False
@@ -245,18 +243,18 @@ Namespace ComSequence
                 ' False.
                 Select Case IntRet
                     Case 1 ' Result OK
-                        retData.EditFlag = CEnumDefine.EEditFlag.BulkSuccess
+                        retData.EditFlag = CEnumDefine.EEditFlag.Registered
                         bDiscard = True
                     Case 10 ' ジョブ競合
-                        retData.EditFlag = CEnumDefine.EEditFlag.BulkError
+                        retData.EditFlag = CEnumDefine.EEditFlag.OnError
                     Case 4 '実行不可(各種制限)
-                        retData.EditFlag = CEnumDefine.EEditFlag.BulkError
+                        retData.EditFlag = CEnumDefine.EEditFlag.OnError
                     Case 7 ' パスワードエラー
-                        retData.EditFlag = CEnumDefine.EEditFlag.BulkError
+                        retData.EditFlag = CEnumDefine.EEditFlag.OnError
                     Case 8
-                        retData.EditFlag = CEnumDefine.EEditFlag.BulkError
+                        retData.EditFlag = CEnumDefine.EEditFlag.OnError
                     Case Else
-                        retData.EditFlag = CEnumDefine.EEditFlag.BulkError
+                        retData.EditFlag = CEnumDefine.EEditFlag.OnError
                         LastSdkError = IntRet
                         log("RegistProgramKey", False, _ProgramKeyList.Item(i).Name)
                         Return False
@@ -655,7 +653,7 @@ Namespace ComSequence
                 ' isGoodId: only ADD entries let the device assign the number, and 1 is sent in
                 ' AuthNo. Auto is set in both branches because RegistIPData is shared by every
                 ' iteration and would otherwise keep the previous entry's value.
-                If (_UserInfoCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.ADD) Then
+                If (_UserInfoCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.Appended) Then
                     RegistIPData.CreateCondition.Auto = True
                     RegistIPData.UserAuthSetting.AuthNo = 1
                 Else

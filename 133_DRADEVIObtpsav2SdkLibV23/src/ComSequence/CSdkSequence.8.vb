@@ -6,8 +6,6 @@ Imports DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth
 Namespace ComSequence
 Partial Public Class CSdkSequence
 
-    <CLSCompliant(False)> _
-    Protected m_sdk As OpenApiSDKv3_KM
 
 #Region "プロトコル(ユーザーアカウント) - 設定ユーザー情報をプリンタに登録　※ 新規用"
     Protected Function RegistUserAuthSettingAsNew(ByVal _UserInfoCollection As CUserInfoCollection,
@@ -372,7 +370,7 @@ Partial Public Class CSdkSequence
             ' Here the edit flag decides numbering, not the stored TrackID. Add items are
             ' auto-numbered, and Auto is set False for every other item so an earlier Add does not
             ' carry over to the next one.
-            If _TrackInfoCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.Add Then
+            If _TrackInfoCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.Appended Then
                 ip.CreateCondition.Auto = True
                 ip.TrackSetting.TrackID = 1
             Else

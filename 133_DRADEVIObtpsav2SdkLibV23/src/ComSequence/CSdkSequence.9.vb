@@ -26,8 +26,6 @@ Imports System.Runtime.InteropServices
 Namespace ComSequence
     Partial Public Class CSdkSequence
 
-        <CLSCompliant(False)>
-        Protected m_sdk As DRADEVIO.OpenApiSDKv3.Outer.OpenApiSDKv3_KM
 
         ''' <summary>
         ''' Returns True for a null or empty list without contacting the device. Otherwise it
@@ -317,10 +315,10 @@ Namespace ComSequence
         End Function
 
         Protected Function isTrackManagementOn(ByVal target As CAuthSetting) As Boolean
-            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.Track Then
+            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackAccount Then
                 Return True
             End If
-            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackWithoutPassword Then
+            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
                 Return True
             End If
             ' UserAuthAndTrack makes both isUserAuthOn and this method return True, so callers may

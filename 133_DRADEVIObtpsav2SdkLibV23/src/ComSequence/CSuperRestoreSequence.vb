@@ -486,7 +486,7 @@ Namespace ComSequence
             End Get
         End Property
 
-        Public Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR
+        Public Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR Implements ComSequence.IComExecutable.LastErrorInfo
             Get
                 Return m_LastError
             End Get
@@ -526,7 +526,7 @@ Namespace ComSequence
         End Property
 
         Public Event PauseProgress(ByVal PauseFlag As Boolean) Implements ComSequence.IComExecutable.PauseProgress
-        Private Event TaskEnd As ComSequence.IComExecutable.TakEndEventHandler
+        Private Event TaskEnd As ComSequence.IComExecutable.TakEndEventHandler Implements ComSequence.IComExecutable.TakEnd
 
         ''' <summary>親Formの処理[Enable]を切替る</summary>
         ''' <param name="IsEnable">Enable[True/:False]</param>

@@ -26,6 +26,7 @@ Namespace ComSequence
 
 
     Delegate Sub TakEndEventHandler()
+    Event TakEnd As TakEndEventHandler
 
     ''' <summary>
     ''' 呼び出し元フォーム
@@ -43,6 +44,9 @@ Namespace ComSequence
     ''' <returns></returns>
     ''' <remarks></remarks>
     Property LastSdkErrorInfo() As Integer
+
+    ''' <summary>最後のエラー</summary>
+    Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR
 
     ''' <summary>
     ''' 対象デバイス情報

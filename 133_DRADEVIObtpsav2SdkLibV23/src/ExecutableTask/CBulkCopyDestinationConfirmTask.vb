@@ -185,7 +185,7 @@ Public Class CBulkCopyDestinationConfirmTask
             ' When login data comes from the master info, the device's simple authentication mode
             ' must be not_set_mode; any other mode is a conflict, and FaultStatus is set here as
             ' well as in Execute.
-            If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.not_set_mode Then
+            If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.None Then
               Me.LastError = ESDKLIBERROR.CONFLICT_AUTHDATA
               Me.m_DeviceManagementInfo.FaultStatus = CDeviceManagementInfo.EFaultStatus.CONFLICT_AUTHDATA
               Return False

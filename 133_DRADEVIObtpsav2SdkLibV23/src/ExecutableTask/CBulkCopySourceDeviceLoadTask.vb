@@ -110,8 +110,8 @@ Namespace ExecutableTask
                     ' This check runs for both branches whenever F2 is selected: a NoSelect or
                     ' NoAuth mode turns even a successful load into a failure with FaultStatus
                     ' NoAuth.
-                    If m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.NoSelect OrElse _
-                       m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.NoAuth Then
+                    If m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.None OrElse _
+                       m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.None Then
                         m_ExecuteResult = False
                         m_DeviceManagementInfo.FaultStatus = CDeviceManagementInfo.EFaultStatus.NoAuth
                     End If
@@ -253,7 +253,7 @@ Namespace ExecutableTask
                     If Not GetAuthData() Then
                         Return False
                     Else
-                        If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.NoAuth Then
+                        If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.None Then
                             LastError = ESDKLIBERROR.CONFLICT_AUTHDATA
                             Return False
                         End If

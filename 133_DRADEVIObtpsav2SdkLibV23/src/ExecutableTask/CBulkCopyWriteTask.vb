@@ -1,5 +1,4 @@
 Imports System.Threading
-Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.IExecutableTask
 Imports DRADEVIO.bt.psa.v2.SdkLibV23.ComSequence
 Imports DRADEVIO.bt.psa.v2.SdkLibV23.Logger
 Imports DRADEVIO.bt.psa.v2.SdkLibV23.ExecutableTask
@@ -18,7 +17,7 @@ Namespace ExecutableTask
         ''' <param name="percentage">完了度(%)</param>
         ''' <remarks></remarks>
         Public Event OnProgress(ByVal percentage As Integer)
-        Private m_ErrorCode As EErrorCode
+        Private m_ErrorCode As Plugin.InterfaceDefine.IExecutableTask.EErrorCode
         Private m_LogFileName As String
         Public Event NextProgress(ByVal Value As Double) Implements Plugin.InterfaceDefine.IExecutableTask.NextProgress
         Public Event PauseProgress(ByVal Value As Boolean) Implements Plugin.InterfaceDefine.IExecutableTask.PauseProgress
@@ -183,7 +182,7 @@ Namespace ExecutableTask
                     ' This reads the setting just fetched from the device (DeviceDataB02), not the
                     ' converted one in DeviceData. The copy is refused with CONFLICT_AUTHDATA
                     ' unless the device's simple authentication mode is NotSet.
-                    If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV23.Device.UserAuth.CAuthSetting.EAuthModeSimple.NotSet Then
+                    If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV23.Device.UserAuth.CAuthSetting.EAuthModeSimple.None Then
                         LastError = CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHDATA
                         m_ExecuteResult = False
                         Exit Sub '失敗（戻り）
@@ -328,7 +327,7 @@ Namespace ExecutableTask
             For indexCount As Integer = 0 To sourceDevice.DeviceDataB02.Authentication.UserCollection.Count - 1
                 Dim sourceItem As DataObjectV23.Device.UserAuth.CUserInfo = sourceDevice.DeviceDataB02.Authentication.UserCollection.Item(indexCount).Copy
                 '全情報にコピー元のユーザー情報を追加
-                sourceItem.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Enable
+                sourceItem.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
                 ' AuthNo and TrackID are blanked on every copied entry, so no numbering is carried
                 ' from the source to the target. Items are copied, so the source collections stay
                 ' unchanged.
@@ -340,7 +339,7 @@ Namespace ExecutableTask
             For indexCount As Integer = 0 To sourceDevice.DeviceDataB02.Authentication.TrackCollection.Count - 1
                 Dim sourceTrackItem As DataObjectV23.Device.UserAuth.CTrackInfo = sourceDevice.DeviceDataB02.Authentication.TrackCollection.Item(indexCount).Copy
                 '全情報にコピー元のトラック情報を追加
-                sourceTrackItem.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Enable
+                sourceTrackItem.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
                 sourceTrackItem.TrackSetting.TrackID = ""
                 destinationDevice.DeviceData.Authentication.TrackCollection.Add(sourceTrackItem)
             Next
@@ -396,7 +395,7 @@ Namespace ExecutableTask
                     If nosupportFaxData AndAlso sourceItem.WhatIsMySendMode() = DataObjectV23.Device.Common.CEnumDefine.SendModeType.Fax Then
                         'ユニットなしMFP(宛先登録不可能)の場合は、対象のアドレス帳NO.を記録する(PPC/生体機器 含む)
                         abbrNoList.Add(sourceItem.AbbrNo)
-                    ElseIf sourceItem.WhatIsMySendMode() = DataObjectV23.Device.Common.CEnumDefine.SendModeType.InternetFax Then
+                    ElseIf sourceItem.WhatIsMySendMode() = DataObjectV23.Device.Common.CEnumDefine.SendModeType.Ifax Then
                         abbrNoList.Add(sourceItem.AbbrNo)
                     ElseIf nosupportSipFaxData AndAlso sourceItem.WhatIsMySendMode() = DataObjectV23.Device.Common.CEnumDefine.SendModeType.SIPFax Then
                         abbrNoList.Add(sourceItem.AbbrNo)
@@ -406,7 +405,7 @@ Namespace ExecutableTask
                         abbrNoList.Add(sourceItem.AbbrNo)
                     Else
                         '全情報に追加
-                        sourceItem.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Enable
+                        sourceItem.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
                         destinationDevice.DeviceData.Address.AbbrCollection.Add(sourceItem)
                     End If
 
@@ -464,7 +463,7 @@ Namespace ExecutableTask
 
 
                     '全情報に追加
-                    sourceItem.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Enable
+                    sourceItem.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
                     destinationDevice.DeviceData.Address.GroupAbbrCollection.Add(sourceItem)
                 End If
 
@@ -493,15 +492,15 @@ Namespace ExecutableTask
 
                     ' A program key that sends to an individual or group entry which was not
                     ' copied is dropped as well, so no key is left pointing at a missing address.
-                    If sourceItem.WhatIsMySendMode = DataObjectV23.Device.Common.CEnumDefine.SendModeType.Abbreviation AndAlso abbrNoList.Contains(sourceItem.SendConfiguration.AddressInfo.AbbrNo) Then
+                    If sourceItem.WhatIsMySendMode = DataObjectV23.Device.Common.CEnumDefine.SendModeType.Abbr AndAlso abbrNoList.Contains(sourceItem.SendConfiguration.AddressInfo.AbbrNo) Then
                         regist = False
                     End If
-                    If sourceItem.WhatIsMySendMode = DataObjectV23.Device.Common.CEnumDefine.SendModeType.GroupAbbreviation AndAlso noSupportGroupAbbrList.Contains(sourceItem.SendConfiguration.AddressInfo.GroupAbbrNo) Then
+                    If sourceItem.WhatIsMySendMode = DataObjectV23.Device.Common.CEnumDefine.SendModeType.GroupAbbr AndAlso noSupportGroupAbbrList.Contains(sourceItem.SendConfiguration.AddressInfo.GroupAbbrNo) Then
                         regist = False
                     End If
 
                     'ファクス以外
-                    If sourceItem.WhatIsMySendMode = DataObjectV23.Device.Common.CEnumDefine.SendModeType.FAX_2 Then
+                    If sourceItem.WhatIsMySendMode = DataObjectV23.Device.Common.CEnumDefine.SendModeType.Fax Then
                         ' FAX_2 program keys are never copied, whatever the target supports.
                         regist = False
                     End If
@@ -524,7 +523,7 @@ Namespace ExecutableTask
                 End If
                 If regist Then
                     '全情報に追加
-                    sourceItem.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Enable
+                    sourceItem.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
 
                     '高度なオプション方式に対応したコンバート
                     If otherMFP Then
@@ -844,7 +843,7 @@ Namespace ExecutableTask
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements Plugin.InterfaceDefine.IExecutableTask.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get
@@ -905,7 +904,7 @@ Namespace ExecutableTask
             End If
         End Sub
 
-        Public Function GetDevice(key As String) As DataObject.IDevice
+        Public Function GetDevice(key As String) As DataObject.IDevice Implements Plugin.InterfaceDefine.IExecutableTask.GetDevice
             Dim ret As DataObject.IDevice
             ' DeviceDataList must be set before this call, because For Each over Nothing throws.
             ' Nothing entries are skipped, the first matching key wins, and Nothing is returned

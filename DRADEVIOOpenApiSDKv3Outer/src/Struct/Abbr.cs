@@ -201,11 +201,9 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 	}
 
 	/// <summary>what a group of address book entries sends (SendGroup)</summary>
-	public enum eAbbrSendGroup
-	{
-		Scan,
-		Fax
-	}
+	public enum eAbbrSendGroup { Scan, Fax, Group }
+
+	public enum eModelType { CLR, BW }
 
 	/// <summary>the numbers of the address book entries of a group</summary>
 	public struct cAbbrNoList
@@ -221,6 +219,8 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		public string Name;
 		public eAbbrSendGroup SendGroup;
 		public cAbbrNoList AbbrNoList;
+		public eModelType Model;
+		public cReferLicence ReferLicence;
 	}
 
 	/// <summary>list of cGroupAbbr</summary>

@@ -12,7 +12,13 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		[XmlEnum("UserBox")]
 		UserBox,
 		[XmlEnum("All")]
-		COM_BOX_CATEGORY_NONE
+		COM_BOX_CATEGORY_NONE,
+		[XmlEnum("UserBox")]
+		NORMAL,
+		[XmlEnum("UserBox")]
+		COM_BOX_CATEGORY_P_BOX,
+		[XmlEnum("All")]
+		enComAll
 	}
 
 	/// <summary>whether a box is a user's (Private) or shared (Public)</summary>
@@ -25,7 +31,17 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		[XmlEnum("Private")]
 		Personal,
 		[XmlEnum("All")]
-		COM_BOX_ATTRIBUTE_DEFAULT
+		COM_BOX_ATTRIBUTE_DEFAULT,
+		[XmlEnum("All")]
+		USERBOX,
+		[XmlEnum("Public")]
+		NORMAL,
+		[XmlEnum("Private")]
+		COM_BOX_ATTRIBUTE_CREATE,
+		[XmlEnum("Private")]
+		enUser,
+		[XmlEnum("All")]
+		enAll
 	}
 
 	/// <summary>the type of a box</summary>
@@ -41,10 +57,32 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		Normal,
 		[XmlEnum("User")]
 		eComBoxType_User,
+		[XmlEnum("User")]
+		USER_BOX,
+		[XmlEnum("User")]
+		UserBox,
+		[XmlEnum("User")]
+		eCOM_USER_BOX,
+		[XmlEnum("User")]
+		STANDARD,
+		[XmlEnum("User")]
+		Public,
+		[XmlEnum("BulletinBoard")]
+		BULLETIN_BOARD,
+		[XmlEnum("User")]
+		BoxTypeUser,
+		[XmlEnum("User")]
+		COM_BOX_TYPE_USER,
+		[XmlEnum("User")]
+		PUBLIC_BOX,
 		[XmlEnum("BulletinBoard")]
 		COM_BOX_TYPE_BULLETIN_BOARD,
 		[XmlEnum("All")]
-		COM_BOX_TYPE_NONE
+		COM_BOX_TYPE_NONE,
+		[XmlEnum("All")]
+		enComAll,
+		[XmlEnum("Extension")]
+		enExtensionBox
 	}
 
 	/// <summary>the search key (index) of a box (a search's COM_SEARCH_NONE: any)</summary>
@@ -53,7 +91,19 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		[XmlEnum("Etc")]
 		Etc,
 		[XmlEnum("All")]
-		COM_SEARCH_NONE
+		COM_SEARCH_NONE,
+		[XmlEnum("All")]
+		DO_NOT_USE,
+		[XmlEnum("All")]
+		Index,
+		[XmlEnum("All")]
+		BOXNO,
+		[XmlEnum("All")]
+		enNone,
+		[XmlEnum("Etc")]
+		BoxName,
+		[XmlEnum("Etc")]
+		COM_SKEY_PUSERNAME
 	}
 
 	/// <summary>the kind of a box</summary>
@@ -159,6 +209,8 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		public eComUserType UserType;
 		public string UserName;
 		public string Password;
+		public long TrackID;
+		public int ServerIndex;
 	}
 
 	/// <summary>Create_UserBox input: with CreateCondition.Auto the device numbers the box</summary>

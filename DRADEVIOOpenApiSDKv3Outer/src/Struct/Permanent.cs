@@ -329,6 +329,19 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		public string NoAuthPullScanOn;
 	}
 
+	/// <summary>the data object's AuthType values (cAuthMode.AuthType)</summary>
+	public static class eComAuthType
+	{
+		public const string NONE = "None";
+		public const string NoAuth = "None";
+	}
+
+	/// <summary>the AssignedAuthUser a device without authentication takes (cAuthMode.AssignedAuthUser)</summary>
+	public static class eFirstAdmin
+	{
+		public const string NONE = "None";
+	}
+
 	/// <summary>as the data object's CAuthMode</summary>
 	public struct cAuthMode
 	{
@@ -750,6 +763,7 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 	{
 		public cFaxSenderInfoList FaxSenderInfoList;
 		public string DefaultVal;
+		public short Default;
 	}
 
 	/// <summary>list of the data object's CFaxSenderInfoList</summary>
@@ -1812,6 +1826,7 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		TCP_SOCKET = TcpSocket,
 		[XmlEnum("WindowsNetwork")]
 		WindowsNetwork,
+		WINDOWS_NETWORK = WindowsNetwork,
 		[XmlEnum("TcpipGeneral")]
 		TcpipGeneral,
 		Tcpip_General = TcpipGeneral,
@@ -1870,7 +1885,7 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		public cBonjour Bonjour;
 		public cNetworkFax NetworkFax;
 		public cMailReceiveSmtp MailReceiveSmtp;
-		public cSmime Smime;
+		public cSmimeSetting Smime;
 	}
 
 	/// <summary>as the data object's CSnmp</summary>
@@ -3224,7 +3239,12 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		MANUAL_TRAY,
 		MANUAL_FIRST_PAGE,
 		INTERNAL_TRAY_1,
-		INTERNAL_TRAY_2
+		INTERNAL_TRAY_2,
+		TRAY_TYPE_NORMAL,
+		TRAY_TYPE_ADF,
+		TRAY_TYPE_OPTION1,
+		TRAY_TYPE_MANU,
+		TRAY_TYPE_BODY
 	}
 
 	/// <summary>Get_Ifax_Setting output</summary>
@@ -3420,7 +3440,8 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 	/// <summary>as the data object's CFileListStamp</summary>
 	public struct cFileList_Stamp
 	{
-		public cRegistFileStampList RegistFileStampList;
+		public short ArraySize;
+		public cRegistFileStampInf[] FileInfo;
 	}
 
 	/// <summary>list of the data object's CRegistFileStampList</summary>
@@ -3449,45 +3470,11 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 	/// <summary>as the data object's CUserAuthData</summary>
 	public struct cUserAuthData
 	{
-		public string DeviceAuthMethod;
-		public string AuthNo;
-		public string AuthDataSize;
-		public string AuthData;
-		public string CardType;
-		public string AuthDataBio;
-		public string AuthDataBioMatch;
-		public string AuthDataMifare;
-		public string AuthDataFelica;
-		public string AuthDataFcfGeneric;
-		public string AuthDataFcfCampus;
-		public string AuthDataSsfc;
-		public string AuthDataMifarePid;
-		public string AuthDataLegicPid;
-		public string AuthDataType;
+		public eDeviceAuthMethod DeviceAuthMethod;
+		public long AuthNo;
+		public short AuthDataSize;
+		public byte[] AuthData;
+		public eCardType CardType;
 	}
 
-	/// <summary>as the data object's CSMimeSetting</summary>
-	public struct cGetSMimeOPData
-	{
-		public string AddressType;
-		public string AddressNo;
-		public string CertSize;
-		public cCertData CertData;
-		public string AddressKind;
-	}
-
-	/// <summary>as the data object's Byte[]</summary>
-	public struct cCertData
-	{
-	}
-
-	/// <summary>as the data object's CSMimeSetting</summary>
-	public struct cSetSMimeIPData
-	{
-		public string AddressType;
-		public string AddressNo;
-		public string CertSize;
-		public cCertData CertData;
-		public string AddressKind;
-	}
 }

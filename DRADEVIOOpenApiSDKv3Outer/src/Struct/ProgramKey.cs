@@ -29,7 +29,10 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		[XmlEnum("Fax")]
 		PUBLIC_GROUP,
 		NoSend = PUBLIC_GROUP,
-		DISPSETTING = PUBLIC_GROUP
+		DISPSETTING = PUBLIC_GROUP,
+		[XmlEnum("All")]
+		AllGroupAbbrs,
+		UnSet
 	}
 
 	/// <summary>Get_ProgramKey_KM input</summary>
@@ -386,10 +389,7 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 	}
 
 	/// <summary>how a program key names its destination (TargetAddressType)</summary>
-	public enum eTargetAddressType
-	{
-		AbbrNo
-	}
+	public enum eTargetAddressType { AbbrNo, Abbr = AbbrNo }
 
 	/// <summary>Regist_ProgramKey input</summary>
 	public struct cRegistProgramKeyIPData

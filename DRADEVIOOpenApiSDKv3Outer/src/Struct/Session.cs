@@ -6,21 +6,51 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 	/// <summary>login kind</summary>
 	public enum eLoginType
 	{
-		COMMON_INTERFACE
+		COMMON_INTERFACE,
+		ByAdministratorUser = COMMON_INTERFACE
 	}
 
 	/// <summary>user kind of a login</summary>
 	public enum eComUserType
 	{
+		/// <summary>the administrator (1: the v2 SdkLib logs in with UserType 1)</summary>
 		[XmlEnum("Admin")]
-		ADMIN_USER,
+		ADMIN_USER = 1,
 		/// <summary>a user of the device's authentication</summary>
 		[XmlEnum("User")]
 		User,
 		eComUserType_ComUser = User,
 		/// <summary>the public user</summary>
 		[XmlEnum("Public")]
-		Public
+		Public,
+		[XmlEnum("Public")]
+		NONE,
+		[XmlEnum("Admin")]
+		ADMIN,
+		[XmlEnum("User")]
+		GeneralUser,
+		[XmlEnum("User")]
+		Normal,
+		[XmlEnum("User")]
+		AUTH_USER_TYPE_INDIVIDUALLY,
+		[XmlEnum("Public")]
+		AUTH_USER_TYPE_BULK,
+		[XmlEnum("BoxSuperUser")]
+		BoxSuperUser,
+		[XmlEnum("Public")]
+		PUBLIC_,
+		[XmlEnum("Public")]
+		PublicUser,
+		[XmlEnum("Public")]
+		UserTypePublic,
+		[XmlEnum("User")]
+		INDIVIDUAL,
+		[XmlEnum("User")]
+		PRIVATE_,
+		[XmlEnum("User")]
+		COM_USER_TYPE_GENERAL,
+		[XmlEnum("Group")]
+		GROUP
 	}
 
 	/// <summary>whether the device's common GUI is used</summary>
@@ -83,11 +113,17 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		public cVersion ProtocolVersion;
 	}
 
-	/// <summary>the device's OpenAPI versions</summary>
-	public struct cOpenAPIVersionInf
+	/// <summary>the list of the device's OpenAPI versions (the data object's COpenAPISupportVersionList)</summary>
+	public struct cOpenAPISupportVersionList
 	{
 		public short ArraySize;
 		public cOpenAPISupportVersion[] SupportVersion;
+	}
+
+	/// <summary>the device's OpenAPI versions</summary>
+	public struct cOpenAPIVersionInf
+	{
+		public cOpenAPISupportVersionList SupportVersion;
 	}
 
 	/// <summary>the device's versions</summary>

@@ -13,6 +13,7 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		SPECIFIED_BY_INDEX = OFFSET,
 		Range = OFFSET,
 		ALL_ITEM = OFFSET,
+		RANGE_MODE = OFFSET,
 		/// <summary>IndexRange: the entries numbered Start to End</summary>
 		[XmlEnum("IndexList")]
 		enComIndex
@@ -28,7 +29,9 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		AUTH_SETTING_PUBLIC_USER = PUBLICUSER,
 		[XmlEnum("All")]
 		AUTH_SETTING_ALL,
-		ALL = AUTH_SETTING_ALL
+		ALL = AUTH_SETTING_ALL,
+		PUBLIC_USER = PUBLICUSER,
+		PUBLIC = PUBLICUSER
 	}
 
 	/// <summary>which tracks a track list holds</summary>
@@ -39,7 +42,11 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		enUser,
 		COM_AUTH_USER = enUser,
 		TrackNo = enUser,
-		USERNAME = enUser
+		USERNAME = enUser,
+		USER_TRACKING = enUser,
+		LOCAL = enUser,
+		Count = enUser,
+		Name = enUser
 	}
 
 	/// <summary>Get_UserAuth_Setting_KM input</summary>
@@ -184,7 +191,11 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		TRACK_ID = TrackNo,
 		SpecifiedByNoTrackName = TrackNo,
 		KEY_NAME = TrackName,
-		SpecifiedByTrackName = TrackName
+		SpecifiedByTrackName = TrackName,
+		TRACKID_NONE = TrackNo,
+		ID = TrackNo,
+		Name = TrackName,
+		NoTrack = 2
 	}
 
 	/// <summary>Get_UserAuth_Setting input</summary>
@@ -217,7 +228,9 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 	/// <summary>err of Set_UserAuth_Setting</summary>
 	public enum eSetUserAuthSettingError
 	{
-		NON = 1
+		NON = 1,
+		/// <summary>a fault the façade does not tell apart: it answers SDK_ERR_OPENAPI (see Get_LastOpenAPIError)</summary>
+		INVALID_USERNAME = 5
 	}
 
 	/// <summary>Set_Track_Setting input: with CreateCondition.Auto the device numbers a new track</summary>
@@ -236,7 +249,9 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 	/// <summary>err of Set_Track_Setting</summary>
 	public enum eSetTrackSettingError
 	{
-		NON = 1
+		NON = 1,
+		/// <summary>a fault the façade does not tell apart: it answers SDK_ERR_OPENAPI (see Get_LastOpenAPIError)</summary>
+		OUT_OF_TRACK_CAPACITY = 5
 	}
 
 	/// <summary>how many users the device's authentication takes</summary>

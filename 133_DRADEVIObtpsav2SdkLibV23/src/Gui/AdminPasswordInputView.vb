@@ -1,0 +1,71 @@
+' Shared by the v2/v3 SdkLibs: 098 (SdkLib) and 105 (SdkLibV31) compile this file too, each under its own root namespace.
+Namespace Gui
+
+    ''' <summary>
+    ''' Asks again for the device's administrator password (twice, to confirm). OK hands back a
+    ''' copy of DeviceManagementInfo with the password and the choice to save it.
+    ''' </summary>
+    Public Class AdminPasswordInputView
+        Inherits Form
+
+        Private m_DeviceManagementInfo As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
+        Private ReadOnly lblDeviceAddr As New Label
+        Private ReadOnly txtPassword As New TextBox
+        Private ReadOnly txtPasswordConfirm As New TextBox
+        Private ReadOnly chkSave As New CheckBox
+        Private WithEvents btnOK As New Button
+        Private ReadOnly btnCancel As New Button
+
+        Public Sub New()
+            Me.Name = "AdminPasswordInputView"
+            Me.Text = "Administrator password"
+            Me.FormBorderStyle = FormBorderStyle.FixedDialog
+            Me.StartPosition = FormStartPosition.CenterParent
+            Me.ClientSize = New Drawing.Size(320, 150)
+            lblDeviceAddr.Name = "lblDeviceAddr"
+            lblDeviceAddr.SetBounds(12, 12, 296, 20)
+            txtPassword.Name = "txtPassword"
+            txtPassword.UseSystemPasswordChar = True
+            txtPassword.SetBounds(12, 38, 296, 20)
+            txtPasswordConfirm.Name = "txtPasswordConfirm"
+            txtPasswordConfirm.UseSystemPasswordChar = True
+            txtPasswordConfirm.SetBounds(12, 64, 296, 20)
+            chkSave.Name = "chkSave"
+            chkSave.Text = "Save"
+            chkSave.SetBounds(12, 90, 200, 20)
+            btnOK.Name = "btnOK"
+            btnOK.Text = "OK"
+            btnOK.SetBounds(152, 118, 75, 25)
+            btnCancel.Name = "btnCancel"
+            btnCancel.Text = "Cancel"
+            btnCancel.DialogResult = DialogResult.Cancel
+            btnCancel.SetBounds(233, 118, 75, 25)
+            Me.Controls.AddRange(New Control() {lblDeviceAddr, txtPassword, txtPasswordConfirm, chkSave, btnOK, btnCancel})
+            Me.AcceptButton = btnOK
+            Me.CancelButton = btnCancel
+        End Sub
+
+        Public Property DeviceManagementInfo() As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
+            Get
+                Return m_DeviceManagementInfo
+            End Get
+            Set(ByVal value As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo)
+                m_DeviceManagementInfo = value.Copy()
+                lblDeviceAddr.Text = value.HostAddress
+                chkSave.Checked = value.AdminInfo.SavePassword
+            End Set
+        End Property
+
+        Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
+            If txtPassword.Text <> txtPasswordConfirm.Text Then
+                txtPasswordConfirm.Focus()
+                Return
+            End If
+            m_DeviceManagementInfo.AdminInfo.Password = txtPassword.Text
+            m_DeviceManagementInfo.AdminInfo.SavePassword = chkSave.Checked
+            Me.DialogResult = DialogResult.OK
+        End Sub
+
+    End Class
+
+End Namespace

@@ -1,0 +1,76 @@
+' Shared by the v2/v3 SdkLibs: 098 (SdkLib) and 105 (SdkLibV31) compile this file too, each under its own root namespace.
+Namespace Gui
+
+    ''' <summary>
+    ''' Asks for the device's OpenAPI user name and password (the password twice) after the
+    ''' device refused them. OK hands back a copy of DeviceManagementInfoData holding them.
+    ''' </summary>
+    Public Class FCommunicationSetting
+        Inherits Form
+
+        Private m_DeviceManagementInfo As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
+        Private ReadOnly lblDeviceAddr As New Label
+        Private ReadOnly txtOpenApiUserName As New TextBox
+        Private ReadOnly txtOpenApiPassword As New TextBox
+        Private ReadOnly txtOpenApiPasswordConfirm As New TextBox
+        Private ReadOnly chkSavePassword As New CheckBox
+        Private WithEvents btnOK As New Button
+        Private ReadOnly btnCancel As New Button
+
+        Public Sub New()
+            Me.Name = "FCommunicationSetting"
+            Me.Text = "Communication settings"
+            Me.FormBorderStyle = FormBorderStyle.FixedDialog
+            Me.StartPosition = FormStartPosition.CenterParent
+            Me.ClientSize = New Drawing.Size(320, 176)
+            lblDeviceAddr.Name = "lblDeviceAddr"
+            lblDeviceAddr.SetBounds(12, 12, 296, 20)
+            txtOpenApiUserName.Name = "txtOpenApiUserName"
+            txtOpenApiUserName.SetBounds(12, 38, 296, 20)
+            txtOpenApiPassword.Name = "txtOpenApiPassword"
+            txtOpenApiPassword.UseSystemPasswordChar = True
+            txtOpenApiPassword.SetBounds(12, 64, 296, 20)
+            txtOpenApiPasswordConfirm.Name = "txtOpenApiPasswordConfirm"
+            txtOpenApiPasswordConfirm.UseSystemPasswordChar = True
+            txtOpenApiPasswordConfirm.SetBounds(12, 90, 296, 20)
+            chkSavePassword.Name = "chkSavePassword"
+            chkSavePassword.Text = "Save"
+            chkSavePassword.SetBounds(12, 116, 200, 20)
+            btnOK.Name = "btnOK"
+            btnOK.Text = "OK"
+            btnOK.SetBounds(152, 144, 75, 25)
+            btnCancel.Name = "btnCancel"
+            btnCancel.Text = "Cancel"
+            btnCancel.DialogResult = DialogResult.Cancel
+            btnCancel.SetBounds(233, 144, 75, 25)
+            Me.Controls.AddRange(New Control() {lblDeviceAddr, txtOpenApiUserName, txtOpenApiPassword, txtOpenApiPasswordConfirm, chkSavePassword, btnOK, btnCancel})
+            Me.AcceptButton = btnOK
+            Me.CancelButton = btnCancel
+        End Sub
+
+        Public Property DeviceManagementInfoData() As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
+            Get
+                Return m_DeviceManagementInfo
+            End Get
+            Set(ByVal value As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo)
+                m_DeviceManagementInfo = value.Copy()
+                lblDeviceAddr.Text = value.HostAddress
+                txtOpenApiUserName.Text = value.OpenApiInfo.OpenApiUserName
+                chkSavePassword.Checked = value.OpenApiInfo.SaveOpenApiUserPassword
+            End Set
+        End Property
+
+        Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
+            If txtOpenApiPassword.Text <> txtOpenApiPasswordConfirm.Text Then
+                txtOpenApiPasswordConfirm.Focus()
+                Return
+            End If
+            m_DeviceManagementInfo.OpenApiInfo.OpenApiUserName = txtOpenApiUserName.Text
+            m_DeviceManagementInfo.OpenApiInfo.OpenApiPassword = txtOpenApiPassword.Text
+            m_DeviceManagementInfo.OpenApiInfo.SaveOpenApiUserPassword = chkSavePassword.Checked
+            Me.DialogResult = DialogResult.OK
+        End Sub
+
+    End Class
+
+End Namespace
