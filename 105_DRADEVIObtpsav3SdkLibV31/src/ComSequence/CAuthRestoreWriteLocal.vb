@@ -150,7 +150,7 @@ Namespace ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property LastErrorInfo As CSdkSequence.ESDKLIBERROR
+        Public Property LastErrorInfo As CSdkSequence.ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 ' Execute resets this to NO_ERROR each time it runs.
                 Return Me.m_LastError
@@ -241,7 +241,7 @@ Namespace ComSequence
         ''' <remarks>
         ''' 外部から捕捉する場合、addhandler を使う場合には、この手法で実装する必要があります。
         ''' </remarks>
-        Public Event TakEnd As IComExecutable.TakEndEventHandler
+        Public Event TakEnd As IComExecutable.TakEndEventHandler Implements IComExecutable.TakEnd
 
         ''' <summary>
         ''' Deviceオブジェクトに基づいた認証情報を装置に書き込む
@@ -316,14 +316,14 @@ Namespace ComSequence
             Select Case Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
                 ' In NONE mode both lists are kept. Mode values not named here also fall through
                 ' and keep both lists.
-                Case DataObjectV31.Device.UserAuth.CAuthSetting.EAuthModeSimple.NONE  'None
+                Case DataObjectV31.Device.UserAuth.CAuthSetting.EAuthModeSimple.None  'None
                     Exit Select
                 ' USER and LOCALUSER share one rule: only the user list in B02 is emptied, and the
                 ' track list is kept.
-                Case DataObjectV31.Device.UserAuth.CAuthSetting.EAuthModeSimple.USER, DataObjectV31.Device.UserAuth.CAuthSetting.EAuthModeSimple.LOCALUSER    'User
+                Case DataObjectV31.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth, DataObjectV31.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer    'User
                     Me.m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
                 ' In TRACK mode only the track list in B02 is emptied.
-                Case DataObjectV31.Device.UserAuth.CAuthSetting.EAuthModeSimple.TRACK   'track
+                Case DataObjectV31.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount   'track
                     Me.m_targetDevice.DeviceDataB02.Authentication.TrackCollection.Clear()
             End Select
             ' Always True. A failure on the way surfaces only as an exception to the caller.

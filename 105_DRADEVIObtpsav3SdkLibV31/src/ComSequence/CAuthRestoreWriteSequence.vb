@@ -272,7 +272,7 @@ Namespace ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Shadows Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR
+        Public Shadows Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return m_LastError
             End Get
@@ -350,7 +350,7 @@ Namespace ComSequence
         ''' 終了時イベント
         ''' </summary>
         ''' <remarks></remarks>
-        Public Event TakEnd As IComExecutable.TakEndEventHandler
+        Public Event TakEnd As IComExecutable.TakEndEventHandler Implements IComExecutable.TakEnd
 
 
         ''' <summary>

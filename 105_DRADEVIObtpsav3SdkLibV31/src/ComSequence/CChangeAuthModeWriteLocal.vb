@@ -38,12 +38,12 @@ Public Class CChangeAuthModeWriteLocal
         ' newly chosen mode.
         Dim orgMode As CAuthSetting.ETrackModeSimple = device.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode
         Dim newMode As CAuthSetting.ETrackModeSimple = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
-        If orgMode = CAuthSetting.ETrackModeSimple.NameSimple AndAlso newMode = CAuthSetting.ETrackModeSimple.EmployeePasswordSimple Then
+        If orgMode = CAuthSetting.ETrackModeSimple.Password AndAlso newMode = CAuthSetting.ETrackModeSimple.Account Then
             isChanged = True
-        ElseIf orgMode = CAuthSetting.ETrackModeSimple.EmployeePasswordSimple AndAlso newMode = CAuthSetting.ETrackModeSimple.NameSimple Then
+        ElseIf orgMode = CAuthSetting.ETrackModeSimple.Account AndAlso newMode = CAuthSetting.ETrackModeSimple.Password Then
             isChanged = True
         End If
-        ' Only a switch between NameSimple and EmployeePasswordSimple converts records. Any other
+        ' Only a switch between Password and Account converts records. Any other
         ' pair of modes, or an unchanged mode, leaves the tracks as they are.
         If Not isChanged Then
             Exit Sub
@@ -54,7 +54,7 @@ Public Class CChangeAuthModeWriteLocal
             ' Switching to name only: the name takes the old password value and TrackInfo is
             ' emptied. Switching the other way: the password and TrackInfo both take the current
             ' name.
-            If newMode = CAuthSetting.ETrackModeSimple.NameSimple Then
+            If newMode = CAuthSetting.ETrackModeSimple.Password Then
                 '２． 「Optional」ダイアログで「EmployeeName・Password　から　NameのみにChange」を許可した場合の追加処理 Add
                 trackList.Item(i).TrackSetting.TrackName = trackList.Item(i).TrackSetting.TrackPassword  '"PW" 
                 trackList.Item(i).TrackSetting.TrackInfo = ""
@@ -147,9 +147,9 @@ Public Class CChangeAuthModeWriteLocal
                 ' The lists are cleared only in DeviceDataB02, after the copy, so DeviceData keeps
                 ' its lists. None clears nothing.
                 Case CAuthSetting.EAuthModeSimple.None
-                Case CAuthSetting.EAuthModeSimple.PasswordSimple, CAuthSetting.EAuthModeSimple.PasswordSimple_AuthWhenPrint
+                Case CAuthSetting.EAuthModeSimple.UserAuth, CAuthSetting.EAuthModeSimple.MiddleServer
                     m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
-                Case CAuthSetting.EAuthModeSimple.Track
+                Case CAuthSetting.EAuthModeSimple.TrackAccount
                     m_targetDevice.DeviceDataB02.Authentication.TrackCollection.Clear()
             End Select
 
@@ -190,7 +190,7 @@ Public Class CChangeAuthModeWriteLocal
     End Property
 
     ''' <summary>概要  : エラー詳細情報を返します。</summary>
-    Public Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR
+    Public Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR Implements IComExecutable.LastErrorInfo
         Get
             Return m_LastError
         End Get
@@ -215,7 +215,7 @@ Public Class CChangeAuthModeWriteLocal
     Public Event PauseProgress As IComExecutable.PauseProgressEventHandler Implements IComExecutable.PauseProgress
 
     ''' <summary>概要  : 操作終了通知イベント</summary>
-    Public Event TakEnd As IComExecutable.TakEndEventHandler
+    Public Event TakEnd As IComExecutable.TakEndEventHandler Implements IComExecutable.TakEnd
 
     ''' <summary>概要  : ログ出力プラグイン操作管理情報クラスを返します。 </summary>
     Public Property DeviceManagementInfo() As CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo

@@ -338,7 +338,7 @@ Namespace ComSequence
 
                 ' This runs whenever the new setting has a simple track mode, whether or not the
                 ' user block above ran.
-                If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.[Nothing] Then
+                If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
                     'ChangeBoxTypeToGroup 追加　2013/02/01
                     '2011/07/01 MPL_List -> MPL_Address  2.22 -> MergeFromPF_2.22 ----------
                     'SimpleMode の場合は トラックモードのBOX のオーナを変更
@@ -459,12 +459,12 @@ Namespace ComSequence
             Dim oldMode = device.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode
             Dim isMatch As Boolean = False
             Dim newMode = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
-            ' Only a switch between PasswordMode and TrackMode changes anything; any other
+            ' Only a switch between Password mode and Account mode changes anything; any other
             ' combination returns at once.
-            If oldMode = CAuthSetting.eTrackModeSimple.PasswordMode AndAlso newMode = CAuthSetting.eTrackModeSimple.TrackMode Then
+            If oldMode = CAuthSetting.ETrackModeSimple.Password AndAlso newMode = CAuthSetting.ETrackModeSimple.Account Then
                 isMatch = True
             End If
-            If oldMode = CAuthSetting.eTrackModeSimple.TrackMode AndAlso newMode = CAuthSetting.eTrackModeSimple.PasswordMode Then
+            If oldMode = CAuthSetting.ETrackModeSimple.Account AndAlso newMode = CAuthSetting.ETrackModeSimple.Password Then
                 isMatch = True
             End If
             If isMatch = False Then
@@ -473,11 +473,11 @@ Namespace ComSequence
 
             Dim trackInfos As CTrackInfoCollection = device.DeviceData.Authentication.TrackCollection
             For i As Integer = 0 To trackInfos.Count - 1
-                ' Switching to PasswordMode, the name takes the password and the info is cleared.
-                ' Switching to TrackMode, the password and info both take the name. For example, a
+                ' Switching to Password mode, the name takes the password and the info is cleared.
+                ' Switching to Account mode, the password and info both take the name. For example, a
                 ' track named "A" with password "x" becomes name "x" after a switch to
-                ' PasswordMode.
-                If newMode = CAuthSetting.eTrackModeSimple.PasswordMode Then
+                ' Password mode.
+                If newMode = CAuthSetting.ETrackModeSimple.Password Then
                     trackInfos(i).TrackSetting.TrackName = trackInfos(i).TrackSetting.TrackPassword
                     trackInfos(i).TrackSetting.TrackInfo = ""
                 Else
@@ -736,7 +736,7 @@ Namespace ComSequence
                 newTrackID = (i + 1).ToString
                 oTrackInfoCollection.Item(i).TrackSetting.TrackID = newTrackID
                 oTrackInfoCollection.Item(i).TrackCounter.TrackID = newTrackID
-                oTrackInfoCollection.Item(i).EditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Edit
+                oTrackInfoCollection.Item(i).EditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                 oTrackIDLinkTable(IDdata) = newTrackID  'constPassiveには必要ない
             Next
         End Sub
@@ -786,7 +786,7 @@ Namespace ComSequence
                 newAuthNo = (i + 1).ToString
                 oUserInfoCollection.Item(i).AuthUserSetting.AuthNo = newAuthNo
                 oUserInfoCollection.Item(i).AuthCounter.AuthNo = newAuthNo
-                oUserInfoCollection.Item(i).EditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Edit 'for supp
+                oUserInfoCollection.Item(i).EditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified 'for supp
             Next
         End Sub
 
@@ -821,7 +821,7 @@ Namespace ComSequence
             End Get
         End Property
 
-        Public Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR
+        Public Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return m_LastError
             End Get
@@ -842,7 +842,7 @@ Namespace ComSequence
 
         Public Event PauseProgress(ByVal IsExecute As Boolean) Implements IComExecutable.PauseProgress
 
-        Public Event TakEnd As IComExecutable.TakEndEventHandler
+        Public Event TakEnd As IComExecutable.TakEndEventHandler Implements IComExecutable.TakEnd
 
         Public Property DeviceManagementInfo() As DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get

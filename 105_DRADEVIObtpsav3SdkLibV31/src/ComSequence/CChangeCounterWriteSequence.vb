@@ -315,7 +315,7 @@ Namespace ComSequence
 
 
                 ' グループボックスの所有者をグループへ
-                If Not m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode = CAuthSetting.ETrackModeSimple.OFF Then
+                If Not m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode = CAuthSetting.ETrackModeSimple.None Then
                     If Not ChangeBoxTypeToGroup(m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList) Then
                         Me.LastError = ESDKLIBERROR.BOX_CHANGE_OWNER
                         Return False
@@ -682,7 +682,7 @@ Namespace ComSequence
                 oTrackInfoCollection(index).TrackCounter.TrackID = newID
                 ' Every track is marked MODIFY, so all of them are written, not just the edited
                 ' ones.
-                oTrackInfoCollection(index).EditFlag = CEnumDefine.EEditFlag.MODIFY
+                oTrackInfoCollection(index).EditFlag = CEnumDefine.EEditFlag.Modified
                 oTrackIDLinkTable(oldID) = newID
             Next
 
@@ -731,7 +731,7 @@ Namespace ComSequence
                 newNo = (index + 1).ToString
                 oUserInfoCollection(index).AuthUserSetting.AuthNo = newNo
                 oUserInfoCollection(index).AuthCounter.AuthNo = newNo
-                oUserInfoCollection(index).EditFlag = CEnumDefine.EEditFlag.MODIFY
+                oUserInfoCollection(index).EditFlag = CEnumDefine.EEditFlag.Modified
             Next
 
         End Sub
@@ -763,7 +763,7 @@ Namespace ComSequence
             End Get
         End Property
 
-        Public Property LastErrorInfo() As ESDKLIBERROR
+        Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return m_LastError
             End Get
@@ -782,7 +782,7 @@ Namespace ComSequence
         End Property
 
         Public Event PauseProgress As IComExecutable.PauseProgressEventHandler Implements IComExecutable.PauseProgress
-        Public Event TakEnd As IComExecutable.TakEndEventHandler
+        Public Event TakEnd As IComExecutable.TakEndEventHandler Implements IComExecutable.TakEnd
 
         Public Property DeviceManagementInfo() As CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get

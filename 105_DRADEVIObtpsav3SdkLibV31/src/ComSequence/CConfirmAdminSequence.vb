@@ -163,7 +163,7 @@ Namespace ComSequence
       End Get
     End Property
 
-    Public Property LastErrorInfo() As ESDKLIBERROR
+    Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
       Get
         Return Me.m_LastError
       End Get
@@ -181,7 +181,7 @@ Namespace ComSequence
       End Set
     End Property
     Public Event PauseProgress(ByVal isPause As Boolean) Implements IComExecutable.PauseProgress
-    Public Event TakEnd As IComExecutable.TakEndEventHandler
+    Public Event TakEnd As IComExecutable.TakEndEventHandler Implements IComExecutable.TakEnd
 
     Public Property DeviceManagementInfo() As CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
       Get

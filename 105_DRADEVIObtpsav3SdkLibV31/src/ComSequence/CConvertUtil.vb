@@ -31,8 +31,8 @@ Namespace ComSequence
       result.MarketArea = source.MarketArea
       result.ModelName = source.ModelName
       result.OpenApiInfo.IsConnected = source.OpenApiInfo.IsConnected
-      result.OpenApiInfo.KMNetHttpdOpenAPiSslUri = source.OpenApiInfo.KMNetHttpdOpenAPiSslUri
-      result.OpenApiInfo.KMNetHttpdOpenAPiUri = source.OpenApiInfo.KMNetHttpdOpenAPiUri
+      result.OpenApiInfo.PrivoVioHttpdOpenAPiSslUri = source.OpenApiInfo.KMNetHttpdOpenAPiSslUri
+      result.OpenApiInfo.PrivoVioHttpdOpenAPiUri = source.OpenApiInfo.KMNetHttpdOpenAPiUri
       result.OpenApiInfo.OpenApiPassword = source.OpenApiInfo.OpenApiPassword
       result.OpenApiInfo.OpenApiUserName = source.OpenApiInfo.OpenApiUserName
       result.OpenApiInfo.Port = source.OpenApiInfo.Port

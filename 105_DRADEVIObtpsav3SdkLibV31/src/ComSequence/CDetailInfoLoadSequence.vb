@@ -619,7 +619,7 @@ Namespace ComSequence
         ''' <summary>
         ''' This event will be triggered when the task is end.
         ''' </summary>
-        Private Event TaskEnd As IComExecutable.TakEndEventHandler
+        Private Event TaskEnd As IComExecutable.TakEndEventHandler Implements IComExecutable.TakEnd
 
         ''' ***************************************************************
         ''' <summary>
@@ -639,7 +639,7 @@ Namespace ComSequence
         ''' <summary>
         ''' Last Error
         ''' </summary>
-        Public Property LastErrorInfo() As ESDKLIBERROR
+        Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
 
             Get
 

@@ -299,7 +299,7 @@ Namespace ComSequence
             End Get
         End Property
 
-        Public Property LastErrorInfo() As ESDKLIBERROR
+        Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return Me.m_LastError
             End Get
@@ -423,8 +423,8 @@ Namespace ComSequence
 
             ' Unless the simple mode is Local with no tracking, the edited auth mode must also
             ' pass IsSameAuthModeForDetailWrite against the device's current mode.
-            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV31.Device.UserAuth.CAuthSetting.EAuthModeSimple.Local OrElse _
-                m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> DataObjectV31.Device.UserAuth.CAuthSetting.ETrackModeSimple.NONE Then
+            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV31.Device.UserAuth.CAuthSetting.EAuthModeSimple.None OrElse _
+                m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> DataObjectV31.Device.UserAuth.CAuthSetting.ETrackModeSimple.None Then
                 If Not m_targetDevice.DeviceData.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(m_targetDevice.DeviceDataB02.Authentication.AuthSetting) Then
                     LastError = ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE
                     Return False
@@ -473,8 +473,8 @@ Namespace ComSequence
 
 
             ' AndAlso keeps SetAuthPermanentSetting from running unless the auth setting is
-            ' flagged INSERT_UPDATE.
-            If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.INSERT_UPDATE AndAlso Not SetAuthPermanentSetting(m_targetDevice) Then
+            ' flagged Modified.
+            If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified AndAlso Not SetAuthPermanentSetting(m_targetDevice) Then
                 '認証設定を登録処理
                 LastError = ESDKLIBERROR.SET_AUTHSETTING
                 Return False
@@ -630,9 +630,9 @@ Namespace ComSequence
                     _Track = trackList.ItemByTrackID(Convert.ToInt32(_User.AuthUserSetting.TrackID))
                 End If
 
-                ' A user whose track is not found, or is flagged DELETE, loses both TrackName and
+                ' A user whose track is not found, or is flagged Deleted, loses both TrackName and
                 ' TrackID before registration.
-                If _Track Is Nothing OrElse _Track.EditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.DELETE Then
+                If _Track Is Nothing OrElse _Track.EditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     _User.AuthUserSetting.TrackName = ""
                     _User.AuthUserSetting.TrackID = ""
                 End If

@@ -159,22 +159,22 @@ Namespace ComSequence
             For i As Integer = 1 To 2000 Step 1
                 Dim abbr As New Device.Address.CAbbr()
                 abbr.AbbrNo = i.ToString("D3")
-                ' Every slot starts as NOT_EXIST, so the list holds numbered but empty entries.
-                abbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NOT_EXIST
+                ' Every slot starts as NotRegistered, so the list holds numbered but empty entries.
+                abbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 _Address.AbbrCollection.Add(abbr.Copy)
             Next
 
             For i As Integer = 1 To 100 Step 1
                 Dim groupAbbr As New Device.Address.CGroupAbbr()
                 groupAbbr.GroupAbbrNo = i.ToString("D3")
-                groupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NOT_EXIST
+                groupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 _Address.GroupAbbrCollection.Add(groupAbbr.Copy)
             Next
 
             For i As Integer = 1 To 400 Step 1
                 Dim programKey As New Device.Address.CProgramKey()
                 programKey.KeyNo = i.ToString("D3")
-                programKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.NOT_EXIST
+                programKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 _Address.ProgramKeyCollection.Add(programKey.Copy)
             Next
 
@@ -231,18 +231,18 @@ Namespace ComSequence
             For i As Integer = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1 Step 1
                 Dim _Abbr As Device.Address.CAbbr = _Device.DeviceData.Address.AbbrCollection(i)
                 Select Case _Abbr.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.NEW_ADD, _
-                         Device.Common.CEnumDefine.EEditFlag.MATCH
+                    Case Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         Device.Common.CEnumDefine.EEditFlag.Registered
                         ' 「新規作成」および「マッチング」から「更新」へ
-                        _Abbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.MODIFY
+                        _Abbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                     ' A deleted entry is swapped for a fresh one that keeps only its number and is
-                    ' flagged NOT_EXIST. The slot stays, so the list keeps its length and
+                    ' flagged NotRegistered. The slot stays, so the list keeps its length and
                     ' numbering.
-                    Case Device.Common.CEnumDefine.EEditFlag.DEL
+                    Case Device.Common.CEnumDefine.EEditFlag.Deleted
                         '「削除」から「存在しない」へ
                         Dim _DelAbbr As New Device.Address.CAbbr()
                         _DelAbbr.AbbrNo = _Abbr.AbbrNo
-                        _DelAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NOT_EXIST
+                        _DelAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         'フィールドがSDK側ですべて埋まっていなくても保存を保証する
                         _Abbr = _DelAbbr
                 End Select
@@ -253,15 +253,15 @@ Namespace ComSequence
             For i As Integer = 0 To _Device.DeviceData.Address.GroupAbbrCollection.Count - 1 Step 1
                 Dim _GroupAbbr As Device.Address.CGroupAbbr = _Device.DeviceData.Address.GroupAbbrCollection(i)
                 Select Case _GroupAbbr.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.NEW_ADD, _
-                         Device.Common.CEnumDefine.EEditFlag.MATCH
+                    Case Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         Device.Common.CEnumDefine.EEditFlag.Registered
                         ' 「新規作成」および「マッチング」から「更新」へ
-                        _GroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.MODIFY
-                    Case Device.Common.CEnumDefine.EEditFlag.DEL
+                        _GroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
+                    Case Device.Common.CEnumDefine.EEditFlag.Deleted
                         '「削除」から「存在しない」へ
                         Dim _DelAbbr As New Device.Address.CGroupAbbr()
                         _DelAbbr.GroupAbbrNo = _GroupAbbr.GroupAbbrNo
-                        _DelAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NOT_EXIST
+                        _DelAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         'フィールドがSDK側ですべて埋まっていなくても保存を保証する
                         _GroupAbbr = _DelAbbr
                 End Select
@@ -272,15 +272,15 @@ Namespace ComSequence
             For i As Integer = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1 Step 1
                 Dim _ProgramKey As Device.Address.CProgramKey = _Device.DeviceData.Address.ProgramKeyCollection(i)
                 Select Case _ProgramKey.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.NEW_ADD, _
-                         Device.Common.CEnumDefine.EEditFlag.MATCH
+                    Case Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         Device.Common.CEnumDefine.EEditFlag.Registered
                         ' 「新規作成」および「マッチング」から「更新」へ
-                        _ProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.MODIFY
-                    Case Device.Common.CEnumDefine.EEditFlag.DEL
+                        _ProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
+                    Case Device.Common.CEnumDefine.EEditFlag.Deleted
                         '「削除」から「存在しない」へ
                         Dim _DelAbbr As New Device.Address.CProgramKey()
                         _DelAbbr.KeyNo = _ProgramKey.KeyNo
-                        _DelAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NOT_EXIST
+                        _DelAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         'フィールドがSDK側ですべて埋まっていなくても保存を保証する
                         _ProgramKey = _DelAbbr
                 End Select
@@ -292,11 +292,11 @@ Namespace ComSequence
                 Dim _User As Device.UserAuth.CUserInfo = _Device.DeviceData.Authentication.UserCollection(i)
 
                 Select Case _User.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.NEW_ADD, _
-                        Device.Common.CEnumDefine.EEditFlag.MATCH, _
-                        Device.Common.CEnumDefine.EEditFlag.DEL
-                        _User.EditFlag = Device.Common.CEnumDefine.EEditFlag.MODIFY
-                    Case Device.Common.CEnumDefine.EEditFlag.NOT_EXIST 'MFPの時点で存在しないユーザー
+                    Case Device.Common.CEnumDefine.EEditFlag.Appended, _
+                        Device.Common.CEnumDefine.EEditFlag.Registered, _
+                        Device.Common.CEnumDefine.EEditFlag.Deleted
+                        _User.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
+                    Case Device.Common.CEnumDefine.EEditFlag.NotRegistered 'MFPの時点で存在しないユーザー
                         '何もしない
                 End Select
 
@@ -308,7 +308,7 @@ Namespace ComSequence
                 Dim _User As Device.UserAuth.CUserInfo = _Device.DeviceData.Authentication.UserCollection(i)
 
                 Select Case _User.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.NOT_EXIST
+                    Case Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         _Device.DeviceData.Authentication.UserCollection.RemoveAt(i)
                 End Select
 
@@ -324,11 +324,11 @@ Namespace ComSequence
                 Dim _Track As Device.UserAuth.CTrackInfo = _Device.DeviceData.Authentication.TrackCollection(i)
 
                 Select Case _Track.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.NEW_ADD, _
-                        Device.Common.CEnumDefine.EEditFlag.MATCH, _
-                        Device.Common.CEnumDefine.EEditFlag.DEL
-                        _Track.EditFlag = Device.Common.CEnumDefine.EEditFlag.MODIFY
-                    Case Device.Common.CEnumDefine.EEditFlag.NOT_EXIST 'MFPの時点で存在しないユーザー
+                    Case Device.Common.CEnumDefine.EEditFlag.Appended, _
+                        Device.Common.CEnumDefine.EEditFlag.Registered, _
+                        Device.Common.CEnumDefine.EEditFlag.Deleted
+                        _Track.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
+                    Case Device.Common.CEnumDefine.EEditFlag.NotRegistered 'MFPの時点で存在しないユーザー
                         '何もしない
                 End Select
 
@@ -339,7 +339,7 @@ Namespace ComSequence
                 Dim _Track As Device.UserAuth.CTrackInfo = _Device.DeviceData.Authentication.TrackCollection(i)
 
                 Select Case _Track.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.NOT_EXIST
+                    Case Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         _Device.DeviceData.Authentication.TrackCollection.RemoveAt(i)
                 End Select
 

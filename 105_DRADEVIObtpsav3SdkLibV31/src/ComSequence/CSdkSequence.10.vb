@@ -6,11 +6,6 @@ Namespace ComSequence
 
 #Region " メンバー変数定義 "
 
-        ''' <summary>
-        ''' バックアップ/復元パスワード
-        ''' </summary>
-        ''' <remarks></remarks>
-        Protected Const BACKUP_PASSWORD As String = "BACKUP_PASSWORD_PLACEHOLDER"
 
 
 #End Region
@@ -69,7 +64,7 @@ Namespace ComSequence
                 TrackSettingSdk.TrackSetting.EnableTrackPassword = True
                 ' Add end 2015.02.02
 
-                If _TrackInfoCollection.Item(i).EditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.[NEW] Then
+                If _TrackInfoCollection.Item(i).EditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     'TrackNoは、1固定とする。
                     TrackSettingSdk.CreateCondition.Auto = True
                     TrackSettingSdk.TrackSetting.TrackID = 1

@@ -11,9 +11,6 @@ Imports DRADEVIO.bt.psa.v3.SdkLibV31.Logger
 Namespace ComSequence
     Partial Public Class CSdkSequence
 
-        '-- OpenApiSDK V3.0 Jan 2014
-        <CLSCompliantAttribute(False)>
-        Protected m_sdk As OpenApiSDKv3_KM
 
 
 #Region "プロパティ"
@@ -143,11 +140,11 @@ Namespace ComSequence
         ''' </summary>
         Protected Function isUserAuthOn(ByVal target As UserAuth.CAuthSetting) As Boolean
 
-            If target.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.User Then
+            If target.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.UserAuth Then
                 Return True
             End If
 
-            If target.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.Synchronization Then
+            If target.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 Return True
             End If
 
@@ -183,15 +180,15 @@ Namespace ComSequence
         ''' so both can hold for one setting.
         ''' </summary>
         Protected Function isTrackManagementOn(ByVal target As UserAuth.CAuthSetting) As Boolean
-            If target.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.Track Then
+            If target.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount Then
                 Return True
             End If
 
-            If target.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.Card Then
+            If target.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
                 Return True
             End If
 
-            If target.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.Synchronization Then
+            If target.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 Return True
             End If
 

@@ -17,11 +17,6 @@ Namespace ComSequence
     Partial Public Class CSdkSequence
 
 #Region "Protected member"
-        ''' <summary>
-        '''   OpenApiSDK object
-        ''' </summary>
-        <System.CLSCompliant(False)> _
-        Protected m_sdk As OpenApiSDKv3_KM
 
 #End Region
 

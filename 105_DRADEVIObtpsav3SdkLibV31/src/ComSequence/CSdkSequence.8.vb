@@ -122,18 +122,18 @@ Namespace ComSequence
                 bResult = False
                 Select Case iSdkErr
                     Case 1
-                        Abb.EditFlag = CEnumDefine.EEditFlag.None_Edit
+                        Abb.EditFlag = CEnumDefine.EEditFlag.Registered
                         bResult = True
                     Case 10
-                        Abb.EditFlag = CEnumDefine.EEditFlag.Can_Not_Edited
+                        Abb.EditFlag = CEnumDefine.EEditFlag.OnError
                     Case 4
-                        Abb.EditFlag = CEnumDefine.EEditFlag.Can_Not_Edited
+                        Abb.EditFlag = CEnumDefine.EEditFlag.OnError
                     Case 7
-                        Abb.EditFlag = CEnumDefine.EEditFlag.Can_Not_Edited
+                        Abb.EditFlag = CEnumDefine.EEditFlag.OnError
                     Case 8
-                        Abb.EditFlag = CEnumDefine.EEditFlag.Can_Not_Edited
+                        Abb.EditFlag = CEnumDefine.EEditFlag.OnError
                     Case Else
-                        Abb.EditFlag = CEnumDefine.EEditFlag.Can_Not_Edited
+                        Abb.EditFlag = CEnumDefine.EEditFlag.OnError
                         LastSdkError = iSdkErr
                         log(tag, False, Abb.Name)
                         Return False
@@ -233,18 +233,18 @@ Namespace ComSequence
                 bResult = False
                 Select Case iSdkErr
                     Case 1
-                        GlobAbb.EditFlag = CEnumDefine.EEditFlag.None_Edit
+                        GlobAbb.EditFlag = CEnumDefine.EEditFlag.Registered
                         bResult = True
                     Case 10
-                        GlobAbb.EditFlag = CEnumDefine.EEditFlag.Can_Not_Edited
+                        GlobAbb.EditFlag = CEnumDefine.EEditFlag.OnError
                     Case 4
-                        GlobAbb.EditFlag = CEnumDefine.EEditFlag.Can_Not_Edited
+                        GlobAbb.EditFlag = CEnumDefine.EEditFlag.OnError
                     Case 7
-                        GlobAbb.EditFlag = CEnumDefine.EEditFlag.Can_Not_Edited
+                        GlobAbb.EditFlag = CEnumDefine.EEditFlag.OnError
                     Case 8
-                        GlobAbb.EditFlag = CEnumDefine.EEditFlag.Can_Not_Edited
+                        GlobAbb.EditFlag = CEnumDefine.EEditFlag.OnError
                     Case Else
-                        GlobAbb.EditFlag = CEnumDefine.EEditFlag.Can_Not_Edited
+                        GlobAbb.EditFlag = CEnumDefine.EEditFlag.OnError
                         LastSdkError = iSdkErr
                         log(tag, False, _GroupAbbrList.Item(key).Name)
                         Return False
@@ -345,18 +345,18 @@ Namespace ComSequence
                 bResult = False
                 Select Case iSdkErr
                     Case 1
-                        ProgKey.EditFlag = CEnumDefine.EEditFlag.None_Edit
+                        ProgKey.EditFlag = CEnumDefine.EEditFlag.Registered
                         bResult = True
                     Case 10
-                        ProgKey.EditFlag = CEnumDefine.EEditFlag.Can_Not_Edited
+                        ProgKey.EditFlag = CEnumDefine.EEditFlag.OnError
                     Case 4
-                        ProgKey.EditFlag = CEnumDefine.EEditFlag.Can_Not_Edited
+                        ProgKey.EditFlag = CEnumDefine.EEditFlag.OnError
                     Case 7
-                        ProgKey.EditFlag = CEnumDefine.EEditFlag.Can_Not_Edited
+                        ProgKey.EditFlag = CEnumDefine.EEditFlag.OnError
                     Case 8
-                        ProgKey.EditFlag = CEnumDefine.EEditFlag.Can_Not_Edited
+                        ProgKey.EditFlag = CEnumDefine.EEditFlag.OnError
                     Case Else
-                        ProgKey.EditFlag = CEnumDefine.EEditFlag.Can_Not_Edited
+                        ProgKey.EditFlag = CEnumDefine.EEditFlag.OnError
                         LastSdkError = iSdkErr
                         log(tag, False, _ProgramKeyList.Item(key).Name)
                         Return False

@@ -222,9 +222,9 @@ Partial Public Class CSdkSequence
             CAuthConverter.UpdateUserAuthSettingToSdk(_UserInfoCollection.Item(i), setUserAuthSettingInf.UserAuthSetting)
             setUserAuthSettingInf.UserAuthSetting.OverWritePassword = OverWritePassword
 
-            ' Here automatic numbering depends on EditFlag I, not on whether AuthNo is valid. Any
+            ' Here automatic numbering depends on EditFlag Appended, not on whether AuthNo is valid. Any
             ' other flag sends the number the converter put in, whatever its value.
-            If (_UserInfoCollection.Item(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.I) Then
+            If (_UserInfoCollection.Item(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended) Then
                 setUserAuthSettingInf.CreateCondition.Auto = True '認証番号指定なし=自動
                 setUserAuthSettingInf.UserAuthSetting.AuthNo = 1
             Else

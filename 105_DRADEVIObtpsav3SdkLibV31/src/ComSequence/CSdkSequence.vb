@@ -261,7 +261,7 @@ Namespace ComSequence
             myLogger.XmlLog("GetAppSSLCertificate_In", XmlSerializeToString(inData))
 
             'openapiの証明書取得実行
-            Dim ret As Boolean = m_sdk.Get_AppSSLCertificate(inData, sdkError)
+            Dim ret As Boolean = CBool(m_sdk.Get_AppSSLCertificate(inData, sdkError))
             myLogger.XmlLog("GetAppSSLCertificate_Out", XmlSerializeToString(inData))
 
             '戻り値が1ならば正常終了
@@ -342,7 +342,7 @@ Namespace ComSequence
             myLogger.XmlLog("Login_In", XmlSerializeToString(logInData))
 
             'openapiのログイン実行
-            Dim output As Boolean = m_sdk.Login(inData, outData, sdkError)
+            Dim output As Boolean = CBool(m_sdk.Login(inData, outData, sdkError))
             myLogger.XmlLog("Login_Out", XmlSerializeToString(outData))
 
             '戻り値が1ならば正常終了
@@ -367,7 +367,7 @@ Namespace ComSequence
         Protected Function Logout() As Boolean
             Dim sdkError As Integer = 0
             'openapiのログアウト実行
-            Dim ret As Boolean = m_sdk.Logout(sdkError)
+            Dim ret As Boolean = CBool(m_sdk.Logout(sdkError))
             '戻り値が１ならば正常終了
             If sdkError = 1 Then
                 log("Logout", True)
@@ -390,7 +390,7 @@ Namespace ComSequence
         Protected Function DisConnect() As Boolean
             Dim sdkError As Integer = 0
             'openapiのDisConnect実行
-            Dim ret As Boolean = m_sdk.DisConnect(sdkError)
+            Dim ret As Boolean = CBool(m_sdk.DisConnect(sdkError))
             '戻り値が１ならば正常終了
             If sdkError = 1 Then
                 log("DisConnect", True)
@@ -423,7 +423,7 @@ Namespace ComSequence
             inData.LockType = eLockType.SAP_PLUGIN_LOCK
             inData.Timeout = LOCK_TIME_OUT
             myLogger.XmlLog("EnterDeviceLock", XmlSerializeToString(inData))
-            Dim ret As Boolean = m_sdk.Enter_DeviceLock(inData, sdkError)
+            Dim ret As Boolean = CBool(m_sdk.Enter_DeviceLock(inData, sdkError))
             '戻り値が1ならば正常終了
             If sdkError = 1 Then
                 log("EnterDeviceLock", True)
@@ -445,7 +445,7 @@ Namespace ComSequence
         Protected Function ExitDeviceLock() As Boolean
 
             Dim sdkError As Integer = 0
-            Dim ret As Boolean = m_sdk.Exit_DeviceLock(sdkError)
+            Dim ret As Boolean = CBool(m_sdk.Exit_DeviceLock(sdkError))
             '戻り値が1ならば正常終了
             If sdkError = 1 Then
                 log("ExitDeviceLock", True)
@@ -575,7 +575,7 @@ Namespace ComSequence
             ' overload maps in the other direction.
             inData.ConvertType = eConvertWSDLType.WSDL_PARAMETER
             inData.SDKParaName = _SDKParaName
-            Dim ret As Boolean = m_sdk.Convert_WSDL_Parameters(inData, outData, sdkError)
+            Dim ret As Boolean = CBool(m_sdk.Convert_WSDL_Parameters(inData, outData, sdkError))
 
             '戻り値が１ならば正常終了
             If sdkError = 1 Then
@@ -603,7 +603,7 @@ Namespace ComSequence
             inData.ConvertType = eConvertWSDLType.SDK_PARAMETER
             inData.APIName = _APIName
             inData.WSDLParaName = _WSDLParaName
-            Dim ret As Boolean = m_sdk.Convert_WSDL_Parameters(inData, outData, sdkError)
+            Dim ret As Boolean = CBool(m_sdk.Convert_WSDL_Parameters(inData, outData, sdkError))
             If sdkError = 1 Then
                 log("Convert_WSDL_Parameters", True)
                 ' Assigned only on success. On failure the caller's SDKParaName is left unchanged.

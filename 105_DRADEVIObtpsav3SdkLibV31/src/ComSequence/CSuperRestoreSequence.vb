@@ -507,7 +507,7 @@ Namespace ComSequence
 
 #Region "シーケンス処理で発生したエラーを取得"
         ''' <summary>シーケンス処理で発生したエラー</summary>
-        Public Property LastErrorInfo() As ESDKLIBERROR
+        Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return m_LastError
             End Get

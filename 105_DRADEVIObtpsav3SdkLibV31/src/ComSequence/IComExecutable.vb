@@ -24,6 +24,8 @@ Namespace ComSequence
     ''' <remarks></remarks>
     Delegate Sub TakEndEventHandler()
 
+    Event TakEnd As TakEndEventHandler
+
     ''' <summary>
     ''' プログレス中断イベント
     ''' </summary>
@@ -58,6 +60,8 @@ Namespace ComSequence
     ''' <returns></returns>
     ''' <remarks></remarks>
     Property LastSdkErrorInfo() As Integer
+
+    Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR
 
     ''' <summary>デバイスクラスオブジェクトを保持します。
     ''' </summary>

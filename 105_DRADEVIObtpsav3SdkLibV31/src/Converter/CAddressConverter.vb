@@ -33,8 +33,8 @@ Namespace Converter
 #Region "SdkデータDataObjectデータ変換（全体リスト変換）"
 
 		''' <summary>
-		''' Builds the full abbreviation slot list. Slots read from the device are marked Update and
-		''' empty slots NonAndWithDefault.
+		''' Builds the full abbreviation slot list. Slots read from the device are marked Registered and
+		''' empty slots NotRegistered.
 		''' </summary>
 		Public Shared Sub SetToAbbrListFromSdk(ByVal source As ArrayList, ByRef dest As DataObjectV31.Device.Address.CAbbrCollection, ByVal maxValue As Integer)
 
@@ -48,7 +48,7 @@ Namespace Converter
 
 				Dim dataObject As New DataObjectV31.Device.Address.CAbbr
 				dataObject = CFromSdkConverter.CopyToDataObject(sourceData, dataObject)
-				dataObject.EditFlag = CEnumDefine.EEditFlag.Update
+				dataObject.EditFlag = CEnumDefine.EEditFlag.Registered
 
 				' Slots are keyed by number, so a later entry with the same number replaces an
 				' earlier one. Numbers outside 1 to maxValue are dropped by the fill loop below. A
@@ -68,7 +68,7 @@ Namespace Converter
 				Else
 					Dim dataObject As New DataObjectV31.Device.Address.CAbbr
 					dataObject.AbbrNo = i.ToString
-					dataObject.EditFlag = CEnumDefine.EEditFlag.NonAndWithDefault
+					dataObject.EditFlag = CEnumDefine.EEditFlag.NotRegistered
 					dest.Add(dataObject)
 				End If
 			Next i
@@ -89,7 +89,7 @@ Namespace Converter
 				dataObject.GroupAbbrNo = sourceData.GroupAbbrNo.ToString
 				dataObject.Name = sourceData.Name
 				dataObject.SendGroup = sourceData.SendGroup.ToString
-				dataObject.EditFlag = CEnumDefine.EEditFlag.Update
+				dataObject.EditFlag = CEnumDefine.EEditFlag.Registered
 
 				'2008.11.25 add ------------------- Start
 				dataObject.ReferLicence = CFromSdkConverter.CopyToDataObject(sourceData.ReferLicence, dataObject.ReferLicence)
@@ -119,7 +119,7 @@ Namespace Converter
 					dest.Add(CType(location.Item(i), DataObjectV31.Device.Address.CGroupAbbr))
 				Else
 					Dim dataObject As New DataObjectV31.Device.Address.CGroupAbbr
-					dataObject.EditFlag = CEnumDefine.EEditFlag.NonAndWithDefault
+					dataObject.EditFlag = CEnumDefine.EEditFlag.NotRegistered
 					dataObject.GroupAbbrNo = i.ToString
 					dest.Add(dataObject)
 				End If
@@ -139,7 +139,7 @@ Namespace Converter
 
 				Dim dataObject As New DataObjectV31.Device.Address.CProgramKey
 				dataObject = CFromSdkConverter.CopyToDataObject(sourceData, dataObject)
-				dataObject.EditFlag = CEnumDefine.EEditFlag.Update
+				dataObject.EditFlag = CEnumDefine.EEditFlag.Registered
 
 				'サイズコードの書き換え
 				dataObject.ScanConfiguration.OriginalSize.SizeCode = SizeCodeSdkToPSDA(sourceData.ScanConfiguration.OriginalSize.SizeCode.ToString)
@@ -157,7 +157,7 @@ Namespace Converter
 					Dim dataObject As New DataObjectV31.Device.Address.CProgramKey
 					dataObject.KeyNo = i.ToString
 					'2008.11.25 Mod ------------------- Start
-					dataObject.EditFlag = CEnumDefine.EEditFlag.NonAndWithDefault
+					dataObject.EditFlag = CEnumDefine.EEditFlag.NotRegistered
 					'2008.11.25 Mod ------------------- End
 					dest.Add(dataObject)
 				End If
@@ -195,21 +195,21 @@ Namespace Converter
 		Public Shared Sub SetToScanSettingFromSdk(ByVal source As cScanPermanentInf, ByRef dest As DataObjectV31.Device.AdminSetting.Permanent.CScan)
 
             dest = CFromSdkConverter.CopyToDataObject(source, dest)
-			' A subject with an entry becomes Update. An empty one becomes NonAndWithDefault, like
+			' A subject with an entry becomes Registered. An empty one becomes NotRegistered, like
 			' an unused address slot.
 			For i As Integer = 0 To dest.SubjectSettingList.Count - 1
 				If dest.SubjectSettingList(i).IsEntry Then
-					dest.SubjectSettingList(i).EditFlag = CEnumDefine.EEditFlag.Update
+					dest.SubjectSettingList(i).EditFlag = CEnumDefine.EEditFlag.Registered
 				Else
-					dest.SubjectSettingList(i).EditFlag = CEnumDefine.EEditFlag.NonAndWithDefault
+					dest.SubjectSettingList(i).EditFlag = CEnumDefine.EEditFlag.NotRegistered
 				End If
 			Next
 
 			For i As Integer = 0 To dest.ContentSettingList.Count - 1
 				If dest.ContentSettingList(i).IsEntry Then
-					dest.ContentSettingList(i).EditFlag = CEnumDefine.EEditFlag.Update
+					dest.ContentSettingList(i).EditFlag = CEnumDefine.EEditFlag.Registered
 				Else
-					dest.ContentSettingList(i).EditFlag = CEnumDefine.EEditFlag.NonAndWithDefault
+					dest.ContentSettingList(i).EditFlag = CEnumDefine.EEditFlag.NotRegistered
 				End If
 			Next
 
@@ -217,18 +217,18 @@ Namespace Converter
 				' Nothing and "" both count as an empty prefix slot.
 				If dest.PrefixSettingList(i).Prefix Is Nothing OrElse _
 					"".Equals(dest.PrefixSettingList(i).Prefix) Then
-					dest.PrefixSettingList(i).EditFlag = CEnumDefine.EEditFlag.NonAndWithDefault
+					dest.PrefixSettingList(i).EditFlag = CEnumDefine.EEditFlag.NotRegistered
 				Else
-					dest.PrefixSettingList(i).EditFlag = CEnumDefine.EEditFlag.Update
+					dest.PrefixSettingList(i).EditFlag = CEnumDefine.EEditFlag.Registered
 				End If
 			Next
 
 			For i As Integer = 0 To dest.SuffixSettingList.Count - 1
 				If dest.SuffixSettingList(i).Suffix Is Nothing OrElse _
 					"".Equals(dest.SuffixSettingList(i).Suffix) Then
-					dest.SuffixSettingList(i).EditFlag = CEnumDefine.EEditFlag.NonAndWithDefault
+					dest.SuffixSettingList(i).EditFlag = CEnumDefine.EEditFlag.NotRegistered
 				Else
-					dest.SuffixSettingList(i).EditFlag = CEnumDefine.EEditFlag.Update
+					dest.SuffixSettingList(i).EditFlag = CEnumDefine.EEditFlag.Registered
 				End If
 			Next
 

@@ -29,16 +29,16 @@ Namespace Converter
                     registDevice = registList.Item(i)
                     correctedDevice = registDeviceList.Item(i)
 
-                    ' ADD and MODIFY entries are always sent. A REGIST entry is sent only when its
-                    ' DeviceDataB02 partner is NONE. A REGIST entry whose partner is also REGIST
+                    ' Appended and Modified entries are always sent. A Registered entry is sent only when its
+                    ' DeviceDataB02 partner is NotRegistered. A Registered entry whose partner is also Registered
                     ' is left out.
                     Select Case correctedDevice.EditFlag
-                        Case EEditFlag.ADD, EEditFlag.MODIFY
+                        Case EEditFlag.Appended, EEditFlag.Modified
                             ' A Copy() is added, not the entry itself, so the result can be
                             ' changed without touching the entry held in DeviceData.
                             correctedList.Add(correctedDevice.Copy())
-                        Case EEditFlag.REGIST
-                            If registDevice.EditFlag = EEditFlag.NONE Then
+                        Case EEditFlag.Registered
+                            If registDevice.EditFlag = EEditFlag.NotRegistered Then
                                 correctedList.Add(correctedDevice.Copy())
                             End If
                     End Select
@@ -67,7 +67,7 @@ Namespace Converter
                 currentAddress = list.Item(i)
 
                 Select Case currentAddress.EditFlag
-                    Case EEditFlag.ADD, EEditFlag.MODIFY
+                    Case EEditFlag.Appended, EEditFlag.Modified
                         ' This is a case-sensitive match on "Box". A SendMode of Nothing would
                         ' throw here.
                         If currentAddress.SendConfiguration.AddressInfo.SendMode.Equals("Box") Then
@@ -112,7 +112,7 @@ Namespace Converter
                 currentAddress = list.Item(lPorgramKeyIndex)
 
                 Select Case currentAddress.EditFlag
-                    Case EEditFlag.ADD, EEditFlag.MODIFY
+                    Case EEditFlag.Appended, EEditFlag.Modified
                         If currentAddress.SendConfiguration.AddressInfo.SendMode.Equals("Box") Then
                             If (currentAddress.SendConfiguration.AddressInfo.BoxMode.BoxID Is Nothing) OrElse currentAddress.SendConfiguration.AddressInfo.BoxMode.BoxID.Equals("") Then
                                 newBox = New CBoxInfo
@@ -152,10 +152,10 @@ Namespace Converter
                     correctedDevice = registDeviceList(i)
 
                     Select Case correctedDevice.EditFlag
-                        Case EEditFlag.ADD, EEditFlag.MODIFY
+                        Case EEditFlag.Appended, EEditFlag.Modified
                             correctedList.Add(correctedDevice.Copy())
-                        Case EEditFlag.REGIST
-                            If registDevice.EditFlag = EEditFlag.NONE Then
+                        Case EEditFlag.Registered
+                            If registDevice.EditFlag = EEditFlag.NotRegistered Then
                                 correctedList.Add(correctedDevice.Copy())
                             End If
                     End Select
@@ -186,10 +186,10 @@ Namespace Converter
                     correctedDevice = registDeviceList.Item(i)
 
                     Select Case correctedDevice.EditFlag
-                        Case EEditFlag.ADD, EEditFlag.MODIFY
+                        Case EEditFlag.Appended, EEditFlag.Modified
                             correctedList.Add(correctedDevice.Copy())
-                        Case EEditFlag.REGIST
-                            If registDevice.EditFlag = EEditFlag.NONE Then
+                        Case EEditFlag.Registered
+                            If registDevice.EditFlag = EEditFlag.NotRegistered Then
                                 correctedList.Add(correctedDevice.Copy())
                             End If
                     End Select
@@ -201,8 +201,8 @@ Namespace Converter
 
 
         ''' <summary>
-        ''' Selects entries whose DeviceDataB02 flag is REGIST but whose edited flag in DeviceData
-        ''' is DELETE or NONE. It returns Nothing when the two lists differ in length.
+        ''' Selects entries whose DeviceDataB02 flag is Registered but whose edited flag in DeviceData
+        ''' is Deleted or NotRegistered. It returns Nothing when the two lists differ in length.
         ''' </summary>
         Public Shared Function CreateDeleteAbbrList(ByVal device As CDevice) As CAbbrCollection
 
@@ -222,10 +222,10 @@ Namespace Converter
                     correctedDevice = registDeviceList.Item(i)
 
                     Select Case correctedDevice.EditFlag
-                        ' Only DELETE and NONE are checked. An entry that is REGIST in
-                        ' DeviceDataB02 but ADD or MODIFY in DeviceData is not deleted here.
-                        Case EEditFlag.DELETE, EEditFlag.NONE
-                            If registDevice.EditFlag = EEditFlag.REGIST Then
+                        ' Only Deleted and NotRegistered are checked. An entry that is Registered in
+                        ' DeviceDataB02 but Appended or Modified in DeviceData is not deleted here.
+                        Case EEditFlag.Deleted, EEditFlag.NotRegistered
+                            If registDevice.EditFlag = EEditFlag.Registered Then
                                 correctedList.Add(correctedDevice.Copy())
                             End If
                     End Select
@@ -256,8 +256,8 @@ Namespace Converter
                     correctedDevice = registDeviceList.Item(i)
 
                     Select Case correctedDevice.EditFlag
-                        Case EEditFlag.DELETE, EEditFlag.NONE
-                            If registDevice.EditFlag = EEditFlag.REGIST Then
+                        Case EEditFlag.Deleted, EEditFlag.NotRegistered
+                            If registDevice.EditFlag = EEditFlag.Registered Then
                                 correctedList.Add(correctedDevice.Copy())
                             End If
                     End Select
@@ -288,8 +288,8 @@ Namespace Converter
                     correctedDevice = registDeviceList.Item(i)
 
                     Select Case correctedDevice.EditFlag
-                        Case EEditFlag.DELETE, EEditFlag.NONE
-                            If registDevice.EditFlag = EEditFlag.REGIST Then
+                        Case EEditFlag.Deleted, EEditFlag.NotRegistered
+                            If registDevice.EditFlag = EEditFlag.Registered Then
                                 correctedList.Add(correctedDevice.Copy())
                             End If
                     End Select
@@ -307,7 +307,7 @@ Namespace Converter
             Dim iIdx As Integer
 
             For iIdx = 0 To _AbbrCollection.Count - 1
-                If _AbbrCollection.Item(iIdx).EditFlag = EEditFlag.REGIST Then
+                If _AbbrCollection.Item(iIdx).EditFlag = EEditFlag.Registered Then
                     tmpList.Add(_AbbrCollection.Item(iIdx).Copy())
                 End If
             Next
@@ -320,7 +320,7 @@ Namespace Converter
             Dim iIdx As Integer
 
             For iIdx = 0 To _GroupAbbrCollection.Count - 1
-                If _GroupAbbrCollection(iIdx).EditFlag = EEditFlag.REGIST Then
+                If _GroupAbbrCollection(iIdx).EditFlag = EEditFlag.Registered Then
                     tmpList.Add(_GroupAbbrCollection(iIdx).Copy())
                 End If
             Next
@@ -333,7 +333,7 @@ Namespace Converter
             Dim iIdx As Integer
 
             For iIdx = 0 To _ProgramKeyCollection.Count - 1
-                If _ProgramKeyCollection.Item(iIdx).EditFlag = EEditFlag.REGIST Then
+                If _ProgramKeyCollection.Item(iIdx).EditFlag = EEditFlag.Registered Then
                     tmpList.Add(_ProgramKeyCollection.Item(iIdx).Copy())
                 End If
             Next

@@ -55,7 +55,7 @@ Public Class CAdminConverter
     ''' <param name="dest">変換先</param>
     ''' <remarks></remarks>
     <System.CLSCompliant(False)> _
-    Public Overloads Shared Sub SetToHeaderFooterInfFromSDK(ByVal source As cHeaderFooterStampList, ByRef dest As CHeaderFooterInf)
+    Public Overloads Shared Sub SetToHeaderFooterInfFromSDK(ByVal source As OpenApiSDKv3.Outer.Struct.cHeaderFooterStampList, ByRef dest As CHeaderFooterInf)
 
         ''初期化
         If dest Is Nothing Then

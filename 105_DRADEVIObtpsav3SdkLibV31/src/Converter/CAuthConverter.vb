@@ -42,7 +42,7 @@ Public Class CAuthConverter
 
         dest = CFromSdkConverter.CopyToDataObject(source, dest)
         ' The flag is set after the copy so the whole setting is marked for sending.
-        dest.EditFlag = CEnumDefine.EEditFlag.Update
+        dest.EditFlag = CEnumDefine.EEditFlag.Registered
 
         ' 認証サーバー登録データのEditFlagもUpdateにする
         ' => 送信対象のため
@@ -51,7 +51,7 @@ Public Class CAuthConverter
                 ' Only servers flagged IsEntryInfo are marked Update; the others keep the flag
                 ' they got from the copy.
                 If .IsEntryInfo Then
-                    .EditFlag = CEnumDefine.EEditFlag.Update
+                    .EditFlag = CEnumDefine.EEditFlag.Registered
                 End If
             End With
         Next
@@ -80,7 +80,7 @@ Public Class CAuthConverter
         If dest.AuthUserSetting.BoxNumberLimit.IsLimitOn = False Then
             dest.AuthUserSetting.BoxNumberLimit.Limit = "0"
         End If
-        dest.EditFlag = CEnumDefine.EEditFlag.Update
+        dest.EditFlag = CEnumDefine.EEditFlag.Registered
 
     End Sub
 #End Region
@@ -320,7 +320,7 @@ Public Class CAuthConverter
 
             ' Every track read from the device is marked Update so that it is sent back on
             ' registration.
-            _destTrackInfo.EditFlag = CEnumDefine.EEditFlag.Update
+            _destTrackInfo.EditFlag = CEnumDefine.EEditFlag.Registered
 
             _destTrackInfo.TrackSetting = CFromSdkConverter.CopyToDataObject(_sourceTrackSetting, _
                                                                                 _destTrackInfo.TrackSetting)

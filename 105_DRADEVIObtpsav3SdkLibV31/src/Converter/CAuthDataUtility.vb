@@ -37,9 +37,9 @@ Namespace Converter
                 For i = 0 To .Count - 1
                     prmUserInfo = .Item(i)
                     With prmUserInfo
-                        ' New and unchanged users are both sent. Deleted users are left for
+                        ' New and modified users are both sent. Deleted users are left for
                         ' CreateDeleteUserList.
-                        If .EditFlag = CEnumDefine.EEditFlag.eEditAdd OrElse .EditFlag = CEnumDefine.EEditFlag.eEditOrg Then
+                        If .EditFlag = CEnumDefine.EEditFlag.Appended OrElse .EditFlag = CEnumDefine.EEditFlag.Modified Then
 
                             ' A blank AuthNo is written as "0" on the device's own entry before
                             ' Copy. This way both the stored item and the returned copy read as
@@ -70,10 +70,10 @@ Namespace Converter
                     End If
 
                     ' 2011.11.08 Add the process for Compatibility Start
-                    If ui.EditFlag = CEnumDefine.EEditFlag.eEditAdd Then
+                    If ui.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         outList.Add(ui.Copy)
-                    ElseIf ui.EditFlag = CEnumDefine.EEditFlag.eEditOrg Then
-                        ' An Org user's AuthNo must parse as an integer. Convert.ToInt32 throws
+                    ElseIf ui.EditFlag = CEnumDefine.EEditFlag.Modified Then
+                        ' A Modified user's AuthNo must parse as an integer. Convert.ToInt32 throws
                         ' FormatException on non-numeric text and gives 0 for Nothing. The number
                         ' must also find an entry in sourceUserList, because that entry's AuthData
                         ' is read next.
@@ -104,9 +104,9 @@ Namespace Converter
                     End If
 
                     '2011.11.08 Add the process for Compatibility Start
-                    If ui.EditFlag = CEnumDefine.EEditFlag.eEditAdd Then
+                    If ui.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         outList.Add(ui.Copy)
-                    ElseIf ui.EditFlag = CEnumDefine.EEditFlag.eEditOrg Then
+                    ElseIf ui.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         source_userInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(ui.AuthUserSetting.AuthNo))
                         If Not ui.UserAuthData.AuthData.Equals(source_userInfo.UserAuthData.AuthData) Then
                             outList.Add(ui.Copy)
@@ -128,7 +128,7 @@ Namespace Converter
             Dim source_userInfo As CUserInfo
             Dim userInfo As CUserInfo
             For Each userInfo In userList
-                If Not (userInfo.EditFlag = CEnumDefine.EEditFlag.eEditAdd OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.eEditDel) Then
+                If Not (userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Deleted) Then
                     If userInfo.UserAuthData.AuthData Is Nothing OrElse _
                       "".Equals(userInfo.UserAuthData.AuthData) Then
                         source_userInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
@@ -155,7 +155,7 @@ Namespace Converter
             Dim source_userInfo As CUserInfo
             Dim userInfo As CUserInfo
             For Each userInfo In userList
-                If Not (userInfo.EditFlag = CEnumDefine.EEditFlag.eEditAdd OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.eEditDel) Then
+                If Not (userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Deleted) Then
                     If userInfo.UserAuthData.AuthData Is Nothing OrElse _
                       "".Equals(userInfo.UserAuthData.AuthData) Then
                         source_userInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
@@ -195,7 +195,7 @@ Namespace Converter
                     prmUserInfo = .Item(i)
                     With prmUserInfo
                         ' Only new users are listed here. Unchanged users are not resent.
-                        If .EditFlag = CEnumDefine.EEditFlag.eEditAdd Then
+                        If .EditFlag = CEnumDefine.EEditFlag.Appended Then
 
                             If String.IsNullOrEmpty(.AuthUserSetting.AuthNo) OrElse .AuthUserSetting.AuthNo.Equals("") Then
                                 .AuthUserSetting.AuthNo = "0"
@@ -324,7 +324,7 @@ Namespace Converter
                 For i = 0 To .Count - 1
                     prmTrackInfo = .Item(i)
                     With prmTrackInfo
-                        If .EditFlag = CEnumDefine.EEditFlag.eEditAdd OrElse .EditFlag = CEnumDefine.EEditFlag.eEditOrg Then
+                        If .EditFlag = CEnumDefine.EEditFlag.Appended OrElse .EditFlag = CEnumDefine.EEditFlag.Modified Then
                             ' A blank TrackID becomes "0" on the device's own entry, as with
                             ' AuthNo for users.
                             If String.IsNullOrEmpty(.TrackSetting.TrackID) OrElse .TrackSetting.TrackID.Equals("") Then
@@ -361,7 +361,7 @@ Namespace Converter
                 For i = 0 To .Count - 1
                     prmUserInfo = .Item(i)
                     With prmUserInfo
-                        If .EditFlag = CEnumDefine.EEditFlag.eEditDel Then
+                        If .EditFlag = CEnumDefine.EEditFlag.Deleted Then
                             ' Only users that hold a real AuthNo exist on the device. A deleted
                             ' user that was never registered has nothing to remove.
                             If Not .AuthUserSetting.AuthNo Is Nothing AndAlso _
@@ -395,7 +395,7 @@ Namespace Converter
                 For i = 0 To .Count - 1
                     prmUserInfo = .Item(i)
                     With prmUserInfo
-                        If .EditFlag = CEnumDefine.EEditFlag.eEditDel Then
+                        If .EditFlag = CEnumDefine.EEditFlag.Deleted Then
                             If Not .AuthUserSetting.AuthNo Is Nothing AndAlso _
                             (Not .AuthUserSetting.AuthNo.Equals("") AndAlso _
                             Not .AuthUserSetting.AuthNo.Equals("0")) Then
@@ -427,7 +427,7 @@ Namespace Converter
                 For i = 0 To prmTrackInfoColl.Count - 1
                     trackInfo = prmTrackInfoColl.Item(i)
                     With trackInfo
-                        If .EditFlag = CEnumDefine.EEditFlag.eEditDel Then
+                        If .EditFlag = CEnumDefine.EEditFlag.Deleted Then
                             If Not .TrackSetting.TrackID Is Nothing AndAlso _
                             (Not .TrackSetting.TrackID.Equals("") AndAlso _
                             Not .TrackSetting.TrackID.Equals("0")) Then
@@ -462,7 +462,7 @@ Namespace Converter
                 For i = 0 To .Count - 1
                     prmTrackInfo = .Item(i)
                     With prmTrackInfo
-                        If .EditFlag = CEnumDefine.EEditFlag.eEditDel Then
+                        If .EditFlag = CEnumDefine.EEditFlag.Deleted Then
                             If Not .TrackSetting.TrackID Is Nothing AndAlso _
                             (Not .TrackSetting.TrackID.Equals("") AndAlso _
                             Not .TrackSetting.TrackID.Equals("0")) Then
@@ -522,7 +522,7 @@ Namespace Converter
             For i As Integer = 0 To appendUserList.Count - 1
                 Dim userInfo As CUserInfo = appendUserList.Item(i)
                 '2010.03.01 SystemAdmin削除
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.eEditAdd OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.eEditOrg Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     'ユーザー登録性能向上
                     If Not userInfo.AuthUserSetting.BoxNumberLimit.IsLimitOn OrElse _
                     (userInfo.AuthUserSetting.BoxNumberLimit.IsLimitOn And userInfo.AuthUserSetting.BoxNumberLimit.LimitValue > 0) Then

@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports DRADEVIO.bt.psa.v3.DataObjectV31
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
-Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.IExecutableTask
+Imports EErrorCode = DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.IExecutableTask.EErrorCode
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
 Imports DRADEVIO.bt.psa.v3.DataConvertV31.UnityToUnity

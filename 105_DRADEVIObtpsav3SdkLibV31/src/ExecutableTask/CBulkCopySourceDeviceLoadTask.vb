@@ -121,7 +121,7 @@ Namespace ExecutableTask
                 If m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.Authentication).DoLoad Then
                     'Simple認証が使えない場合でも一括登録後に有効にする：Administarotor/ViewerのPWのみUserAuth.datに残って使われない認証データとすべきか
                     If m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuth OrElse _
-                        m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.NoMode Then
+                        m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.None Then
                         'Adminで認証を行っている場合
                         'Userで認証を行っている場合
                         m_ExecuteResult = False
@@ -297,7 +297,7 @@ Namespace ExecutableTask
                     End If
                     ' NoMode after loading authentication from the device stops the load with
                     ' CONFLICT_AUTHDATA, which maps to ConfRegistUserText.
-                    If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.NoMode Then
+                    If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.None Then
                         m_LastError = CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHDATA
                         LastError = CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHDATA
                         Return False

@@ -49,7 +49,7 @@ Namespace ExecutableTask
         ''' m_DeviceManagementInfo and the device data list must be set through their properties
         ''' before this is called.
         ''' </summary>
-        Public Sub Execute()
+        Public Sub Execute() Implements IExecutableTask.Execute
             'ソースデバイスの設定
             setSourceDevice()
 
@@ -393,7 +393,7 @@ Namespace ExecutableTask
             destinationDevice.DeviceData.Authentication.UserCollection.Clear()
             For intCnt As Integer = 0 To sourceDevice.DeviceDataB02.Authentication.UserCollection.Count - 1
                 userInfo = sourceDevice.DeviceDataB02.Authentication.UserCollection.Item(intCnt).Copy()
-                userInfo.EditFlag = Modest.Device.Common.CEnumDefine.EEditFlag.Add
+                userInfo.EditFlag = Modest.Device.Common.CEnumDefine.EEditFlag.Appended
                 ' Source numbers are not carried over; every user goes in as a new entry with a
                 ' blank AuthNo.
                 userInfo.AuthUserSetting.AuthNo = ""
@@ -405,7 +405,7 @@ Namespace ExecutableTask
             ' 書込み元の全ての認証情報を取得する。
             For intCnt As Integer = 0 To sourceDevice.DeviceDataB02.Authentication.TrackCollection.Count - 1
                 trackInfo = sourceDevice.DeviceDataB02.Authentication.TrackCollection.Item(intCnt).Copy
-                trackInfo.EditFlag = Modest.Device.Common.CEnumDefine.EEditFlag.Add
+                trackInfo.EditFlag = Modest.Device.Common.CEnumDefine.EEditFlag.Appended
                 ' Department IDs are blanked as well; users are linked to departments by name in
                 ' updateLinkTrackID, not by the source ID.
                 trackInfo.TrackSetting.TrackID = ""
@@ -452,7 +452,7 @@ Namespace ExecutableTask
                     If True = prohibitionEntrySendMode_Fax AndAlso srcAbrr.WhatIsMySendMode() = Modest.Device.Common.CEnumDefine.SendModeType.Fax Then
                         '登録不可
                         prohibitionEntryAbbrList.Add(srcAbrr.AbbrNo)
-                    ElseIf srcAbrr.WhatIsMySendMode() = Modest.Device.Common.CEnumDefine.SendModeType.EFax Then
+                    ElseIf srcAbrr.WhatIsMySendMode() = Modest.Device.Common.CEnumDefine.SendModeType.Ifax Then
                         prohibitionEntryAbbrList.Add(srcAbrr.AbbrNo)
                     ElseIf True = prohibitionEntrySendMode_SipFax AndAlso srcAbrr.WhatIsMySendMode() = Modest.Device.Common.CEnumDefine.SendModeType.SipFax Then
                         prohibitionEntryAbbrList.Add(srcAbrr.AbbrNo)
@@ -471,7 +471,7 @@ Namespace ExecutableTask
                             End If
                         End With
 
-                        srcAbrr.EditFlag = Modest.Device.Common.CEnumDefine.EEditFlag.Add
+                        srcAbrr.EditFlag = Modest.Device.Common.CEnumDefine.EEditFlag.Appended
                         destinationDevice.DeviceData.Address.AbbrCollection.Add(srcAbrr)
                     End If
                 End If
@@ -506,7 +506,7 @@ Namespace ExecutableTask
                         If srcGroupAbrr.AbbrNoList.Count = 0 Then
                             prohibitionEntryGroupAbbrList.Add(srcGroupAbrr.GroupAbbrNo)
                         Else
-                            srcGroupAbrr.EditFlag = Modest.Device.Common.CEnumDefine.EEditFlag.Add
+                            srcGroupAbrr.EditFlag = Modest.Device.Common.CEnumDefine.EEditFlag.Appended
                             destinationDevice.DeviceData.Address.GroupAbbrCollection.Add(srcGroupAbrr)
                         End If
                     End If
@@ -533,17 +533,17 @@ Namespace ExecutableTask
                     End If
 
                     ' Program keys that send to a dropped entry or a dropped group are not copied.
-                    If srcProgramKey.WhatIsMySendMode() = Modest.Device.Common.CEnumDefine.SendModeType.AbbrNo AndAlso
+                    If srcProgramKey.WhatIsMySendMode() = Modest.Device.Common.CEnumDefine.SendModeType.Abbr AndAlso
                             prohibitionEntryAbbrList.Contains(srcProgramKey.SendConfiguration.AddressInfo.AbbrNo) Then
                         isEntryProgramKey = False
                     End If
 
-                    If srcProgramKey.WhatIsMySendMode() = Modest.Device.Common.CEnumDefine.SendModeType.GroupAbbrNo AndAlso
+                    If srcProgramKey.WhatIsMySendMode() = Modest.Device.Common.CEnumDefine.SendModeType.GroupAbbr AndAlso
                        prohibitionEntryGroupAbbrList.Contains(srcProgramKey.SendConfiguration.AddressInfo.GroupAbbrNo) Then
                         isEntryProgramKey = False
                     End If
 
-                    If srcProgramKey.WhatIsMySendMode() = Modest.Device.Common.CEnumDefine.SendModeType.EFax Then
+                    If srcProgramKey.WhatIsMySendMode() = Modest.Device.Common.CEnumDefine.SendModeType.Ifax Then
                         isEntryProgramKey = False
                     End If
 
@@ -564,7 +564,7 @@ Namespace ExecutableTask
                 End If
 
                 If isEntryProgramKey Then
-                    srcProgramKey.EditFlag = Modest.Device.Common.CEnumDefine.EEditFlag.Add
+                    srcProgramKey.EditFlag = Modest.Device.Common.CEnumDefine.EEditFlag.Appended
 
                     With srcProgramKey
                         If .WhatIsMySendMode() = Modest.Device.Common.CEnumDefine.SendModeType.Fax AndAlso
@@ -1017,7 +1017,7 @@ Namespace ExecutableTask
             m_SourceDevice = DirectCast(GetDevice(m_SourceDevice.Key()), Modest.CDevice)
         End Sub
 
-        Public Function GetDevice(ByVal key As String) As DRADEVIO.bt.psa.v2.DataObject.IDevice
+        Public Function GetDevice(ByVal key As String) As DRADEVIO.bt.psa.v2.DataObject.IDevice Implements IExecutableTask.GetDevice
             ' m_DeviceDataList must not be Nothing; Nothing items are skipped and the first item
             ' with a matching key is returned.
             For Each sdkDevice As DRADEVIO.bt.psa.v2.DataObject.IDevice In m_DeviceDataList

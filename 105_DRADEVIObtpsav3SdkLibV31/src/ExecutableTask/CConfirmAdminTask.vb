@@ -173,7 +173,7 @@ Public Class CConfirmAdminTask
 
 #Region "プロパティ"
 
-	Public ReadOnly Property ExecuteResult() As Boolean
+	Public ReadOnly Property ExecuteResult() As Boolean Implements DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.IExecutableTask.ExecuteResult
 		Get
 			Return m_ExecuteResult
 		End Get
