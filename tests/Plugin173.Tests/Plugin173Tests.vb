@@ -18,7 +18,7 @@ Public Class Plugin173Tests
     Private Const Password As String = "12345678"
     Private Const CryptoKey As String = "plugin173-tests"
     Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "Plugin173Tests" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly m_Device As OpenApiDevice.DeviceServer
+    Private m_Device As OpenApiDevice.DeviceServer
     Private ReadOnly m_Views As New List(Of Form)
 
     Public Sub New()
@@ -88,20 +88,25 @@ Public Class Plugin173Tests
     End Sub
 
     ''' <summary>
-    ''' Runs the action while a timer answers each modal dialog that opens: answer(form) fills it in,
-    ''' then its default button is pressed. Returns the names of the dialogs answered.
+    ''' Runs the action while a timer answers the modal dialog on top (the last one opened): answer(form)
+    ''' fills it in, then its default button is pressed. Returns the names of the dialogs answered.
     ''' </summary>
     Private Function Answering(ByVal action As Action, Optional ByVal answer As Action(Of Form) = Nothing) As List(Of String)
         Dim asked As New List(Of String)
+        Dim pressing As New HashSet(Of Form)
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
-                                   For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If form.Modal AndAlso form.Visible AndAlso form.AcceptButton IsNot Nothing Then
-                                           asked.Add(form.Name)
-                                           If answer IsNot Nothing Then answer(form)
-                                           form.AcceptButton.PerformClick()
-                                       End If
-                                   Next
+                                   Dim form As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not pressing.Contains(f))
+                                   If form IsNot Nothing AndAlso form.AcceptButton IsNot Nothing AndAlso form.Enabled Then
+                                       asked.Add(form.Name)
+                                       If answer IsNot Nothing Then answer(form)
+                                       ' Pressed from the message loop, so that a dialog it opens is answered too.
+                                       form.BeginInvoke(New Action(Sub()
+                                                                       pressing.Add(form)
+                                                                       form.AcceptButton.PerformClick()
+                                                                       pressing.Remove(form)
+                                                                   End Sub))
+                                   End If
                                End Sub
         timer.Start()
         Try
@@ -181,6 +186,123 @@ Public Class Plugin173Tests
 
         Dim reopened As FDeviceView = Open(NewPlugin())
         Assert.Equal({"Sales", "Service desk", "Accounts"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
+    End Sub
+
+    ''' <summary>Clicks a menu item of the window (its name is the tail of its text's resource key).</summary>
+    Private Shared Sub ClickMenu(ByVal view As FDeviceView, ByVal name As String)
+        Dim items As Func(Of ToolStripItemCollection, IEnumerable(Of ToolStripMenuItem)) = Nothing
+        items = Function(c) c.OfType(Of ToolStripMenuItem).SelectMany(Function(i) {i}.Concat(items(i.DropDownItems)))
+        Dim item As ToolStripMenuItem = Assert.Single(items(view.MainMenuStrip.Items), Function(i) i.Name = name)
+        Assert.True(item.Enabled, name & " is disabled")
+        item.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub SpeedDialsOfAnOldDeviceAreAddedToTheFreeNumbersAndWritten()
+        ' The old device (stubs/OldDeviceImport): a PI3502 at 127.0.0.1 whose export holds two entries.
+        Dim oldDevices As String = Path.Combine(m_Folder, "old")
+        Directory.CreateDirectory(Path.Combine(oldDevices, "127.0.0.1"))
+        File.WriteAllText(Path.Combine(oldDevices, "127.0.0.1", "login.txt"), "secret")
+        File.WriteAllText(Path.Combine(oldDevices, "127.0.0.1", "PI3502_Abbr.txt"),
+                          String.Join(vbTab, {"1", "", "old@example.com", "Old office", "", "", "", "", "", "", "", "", "", "", "", "1"}) & vbCrLf &
+                          String.Join(vbTab, {"2", "", "desk@example.com", "Old desk", "", "", "", "", "", "", "", "", "", "", "", "1"}) & vbCrLf)
+        Environment.SetEnvironmentVariable("PSA_OLDDEVICE_DIR", oldDevices)
+        Try
+            Dim view As FDeviceView = Open(NewPlugin())
+            Dim abbrView As Form = ShowFunction(view, CiOpPh20PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+            Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_3_3"),
+                                                     Sub(dialog)
+                                                         Select Case dialog.Name
+                                                             Case "frmSelectDevice"
+                                                                 Find(Of RadioButton)(dialog, "rdoInputIp").Checked = True
+                                                                 Find(Of ComboBox)(dialog, "cmbSelectOLDDevice").SelectedItem = "PI3502"
+                                                                 Find(Of TextBox)(dialog, "txtIPAddr").Text = "127.0.0.1"
+                                                             Case "frmInputPassword"
+                                                                 ' A PsaTextBox, whose Text (Shadows) is its inner box's.
+                                                                 CObj(Assert.Single(dialog.Controls.Find("txtPassWord_Acs", True))).Text = "secret"
+                                                             Case "frmSelectABURecord"
+                                                                 For Each item As ListViewItem In Find(Of ListView)(dialog, "lstRecord").Items
+                                                                     item.Selected = True
+                                                                 Next
+                                                                 Find(Of Button)(dialog, "btnSelect").PerformClick()
+                                                         End Select
+                                                     End Sub)
+            Assert.Equal({"frmSelectDevice", "frmInputPassword", "frmSelectABURecord"}, asked)
+            ' The registered entries stay; the old ones fill the first free numbers, shown as added.
+            Assert.Equal({"Sales", "Support", "Accounts", "Old office", "Old desk"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
+            Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+        Finally
+            Environment.SetEnvironmentVariable("PSA_OLDDEVICE_DIR", Nothing)
+        End Try
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"Sales", "Support", "Accounts", "Old office", "Old desk"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
+    End Sub
+
+    <Fact>
+    Public Sub TracksOfAnOldDeviceAreAddedToTheAccountTracks()
+        ' The old device's track export (TERRA's, two heading rows): password, name, print limit.
+        Dim oldDevices As String = Path.Combine(m_Folder, "old")
+        Directory.CreateDirectory(Path.Combine(oldDevices, "127.0.0.1"))
+        File.WriteAllText(Path.Combine(oldDevices, "127.0.0.1", "login.txt"), "secret")
+        File.WriteAllText(Path.Combine(oldDevices, "127.0.0.1", "TERRA_Track.txt"), "h" & vbCrLf & "h" & vbCrLf & "pw1" & vbTab & "Sales team" & vbTab & "100" & vbCrLf)
+        Environment.SetEnvironmentVariable("PSA_OLDDEVICE_DIR", oldDevices)
+        Try
+            Dim view As FDeviceView = Open(NewPlugin())
+            Dim trackView As Form = ShowFunction(view, CiOpPh20PluginTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
+            Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_3_3"),
+                                                     Sub(dialog)
+                                                         Select Case dialog.Name
+                                                             Case "frmSetIP"
+                                                                 CObj(Assert.Single(dialog.Controls.Find("txtIPAddr", True))).Text = "127.0.0.1"
+                                                             Case "frmInputPassword"
+                                                                 CObj(Assert.Single(dialog.Controls.Find("txtPassWord_Acs", True))).Text = "secret"
+                                                             Case "frmSelectTrackRecord"
+                                                                 For Each item As ListViewItem In Find(Of ListView)(dialog, "lstRecord").Items
+                                                                     item.Selected = True
+                                                                 Next
+                                                                 Find(Of Button)(dialog, "btnSelect").PerformClick()
+                                                         End Select
+                                                     End Sub)
+            Assert.Equal({"frmSetIP", "frmInputPassword", "frmSelectTrackRecord"}, asked)
+            Dim added As CTrackInfo = Assert.Single(view.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo), Function(t) t.EditFlag = CEnumDefine.EEditFlag.Appended)
+            Assert.Equal("Sales team", added.TrackSetting.TrackName)
+            Assert.Contains(Find(Of ListView)(trackView, "lstTrack").Items.Cast(Of ListViewItem), Function(i) i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Any(Function(c) c.Text = "Sales team"))
+        Finally
+            Environment.SetEnvironmentVariable("PSA_OLDDEVICE_DIR", Nothing)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AuthRestoreWritesTheAuthSettingsBackToTheDevice()
+        ' Account tracks (the V3.4 name) on a device with a hard disk, which the menu item needs (it then
+        ' keeps user boxes, none here); the track counters a restore writes back are kept apart.
+        m_Device.Stop()
+        Dim data As New Xml.XmlDocument
+        data.Load(Path.Combine(m_Folder, "device.xml"))
+        data.SelectSingleNode("//Option/Hdd/Installed").InnerText = "true"
+        data.SelectSingleNode("//AuthSetting/AuthMode/AuthType").InnerText = "None"
+        data.SelectSingleNode("//AuthSetting/TrackMode/TrackType").InnerText = "AccountPassword"
+        Dim boxes As Xml.XmlElement = data.CreateElement("UserBoxList")
+        boxes.SetAttribute("List", "BoxInfo")
+        boxes.SetAttribute("Key", "BoxID")
+        data.SelectSingleNode("/Device/Items").AppendChild(boxes)
+        data.SelectSingleNode("/Device/Items").AppendChild(data.CreateElement("TrackCounter"))
+        data.Save(Path.Combine(m_Folder, "device.xml"))
+        m_Device = New OpenApiDevice.DeviceServer(Path.Combine(m_Folder, "device.xml"))
+        m_Device.Start(0)
+
+        Dim view As FDeviceView = Open(NewPlugin())
+        ShowFunction(view, CiOpPh20PluginTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
+        Dim results As New List(Of String)
+        ' The wizard: its confirm page (Start), then its result page (Complete).
+        Assert.Equal({"AuthRestoreWizard", "AuthRestoreWizard"}, Answering(Sub() ClickMenu(view, "MenuItem_0_6"),
+                                                                           Sub(dialog) results.AddRange(dialog.Controls.Find("lblResult_No", True).Select(Function(c) c.Text))))
+        Assert.DoesNotContain("Write Error", Assert.Single(results))
+
+        ' The restore deleted the device's tracks and registered the window's again.
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"Office", "Lab"}, reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Where(Function(t) t.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(t) t.TrackSetting.TrackName))
     End Sub
 
     <Fact>

@@ -238,8 +238,8 @@ Namespace Utility
                 ' 2, PASTE_ENABLE at rows 3 and 5, and three sources, rows 3 and 5 get sources 0
                 ' and 1, source 2 is not pasted, and 2 is returned.
                 For intToCount = intToStartRow To objToData.Count - 1
-                    If objToData.Item(intToCount).EditFlag = CEnumDefine.EEditFlag.Registered Then
-                        objFromData.Item(intFromCount).EditFlag = CEnumDefine.EEditFlag.Modified 'こちらが貼付け元のデータ なんのためか余計なことをする
+                    If objToData.Item(intToCount).EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
+                        objFromData.Item(intFromCount).EditFlag = CEnumDefine.EEditFlag.Appended 'こちらが貼付け元のデータ なんのためか余計なことをする
                         ' The source entry takes the target slot's AbbrNo before conversion so
                         ' that the converted entry lands on that slot's number. This changes the
                         ' caller's source collection as well.
@@ -465,7 +465,7 @@ Namespace Utility
             objEditSendGroupType = GetSendGroupType(objEditAbbr.SendConfiguration.AddressInfo.SendMode)
 
             '追加した場合、対象外
-            If objEditAbbr.EditFlag = CEnumDefine.EEditFlag.Registered Then
+            If objEditAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
                 Return DialogResult.OK
             End If
 
@@ -642,8 +642,8 @@ Namespace Utility
             intCount = 0
             For intFromCount = 0 To objFromData.Count - 1
                 For intToCount = intToStartRow To objToData.Count - 1
-                    If objToData.Item(intToCount).EditFlag = CEnumDefine.EEditFlag.Registered Then
-                        objFromData.Item(intFromCount).EditFlag = CEnumDefine.EEditFlag.Modified
+                    If objToData.Item(intToCount).EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
+                        objFromData.Item(intFromCount).EditFlag = CEnumDefine.EEditFlag.Appended
                         objFromData.Item(intFromCount).AbbrNo = objToData.Item(intToCount).AbbrNo
                         ' The target row now holds the same object as the source row, not a copy,
                         ' so the flag and number set above show in both collections.

@@ -18,7 +18,7 @@ Namespace GUI.Main
         Friend WithEvents mnuLoadFromDevice As New ToolStripMenuItem
         Friend WithEvents mnuWriteToDevice As New ToolStripMenuItem
         Friend mnuFileImport As New ToolStripMenuItem
-        Friend mnuFileImportFromOldDeviceFile As New ToolStripMenuItem
+        Friend WithEvents mnuFileImportFromOldDeviceFile As New ToolStripMenuItem
         Friend mnuFileExport As New ToolStripMenuItem
         Friend WithEvents mnuFileExportAddress As New ToolStripMenuItem
         Friend WithEvents mnuFileExportUser As New ToolStripMenuItem
@@ -103,10 +103,6 @@ Namespace GUI.Main
             mnuEditSearch.Tag = "btnFind_AcsD"
             mnuEditSetDefault.Tag = "btnDefaultSetting_Acs"
             mnuListColumnSetting.Tag = "btnListColumnSetting_AcsD"
-            ' Loading the address book from an old device needs DeviceImportLib (036), not in the build yet.
-            mnuFileImportFromOldDeviceFile.Available = False
-            ' The auth-restore wizard (GUI/Main/AuthRestore) is out of the build: it needs error codes and auth modes that V34 lacks.
-            mnuAuthRestore.Available = False
 
             Me.Text = CResource.GetResource("GUI.Main.FDeviceView", "", "") ' Device settings
             lblSelectFunction_Acs.Text = CResource.GetResource("GUI.Main.FDeviceView.pnlMain.pnlLeft.lblSelectFunction_Acs", "", "") ' Select a function
@@ -290,7 +286,7 @@ Namespace GUI.Main
         End Sub
 #End Region
 
-#Region "Load, write, export, auth restore"
+#Region "Load, write, export, import, auth restore"
         Private Sub LoadFromDevice(ByVal sender As Object, ByVal e As EventArgs) Handles btnLoad_AcsD.Click, mnuLoadFromDevice.Click
             LoadDevice()
         End Sub
@@ -316,6 +312,43 @@ Namespace GUI.Main
                     msg.ShowErrorMsg("Message_WriteError", "")
                 End If
             End Using
+        End Sub
+
+        ''' <summary>
+        ''' Imports the speed dials (into the free numbers, from the first) or the account tracks of
+        ''' an old device through DeviceImportLib, then shows them as added.
+        ''' </summary>
+        Private Sub ImportFromOldDevice(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileImportFromOldDeviceFile.Click
+            Dim access As New Controls.CDeviceAccess(Me, m_ParameterInfo)
+            Dim device As DataObjectV34.CDevice = Me.TargetDevice
+            Dim result As String
+            If m_CurrentFunction = CiOpPh20PluginTypes.FunctionTreeNodeType.AuthAccountType Then
+                result = access.LoadTrackFromOldDevice(device)
+            Else
+                Dim intEntry, intEmpty, intError As Integer
+                Utility.CAbbr.DataCount(device.DeviceData.Address.AbbrCollection, intEntry, intEmpty, intError)
+                result = access.LoadAbbrFromOldDevice(intEmpty, intEmpty, device, 0)
+            End If
+            If result <> "" Then
+                Dim msg As New CMessageBox(m_Plugin.MessageBoxTitle)
+                msg.ShowErrorMsg(result, "")
+            End If
+            Dim view As AbstractMfpView = ActiveView()
+            If view IsNot Nothing Then CObj(view).DispListView()
+            m_ParameterInfo.UpdateTree(device)
+            SetMenuEnabled()
+        End Sub
+
+        ''' <summary>
+        ''' Restores the auth settings of the window's data to the device (the auth restore wizard)
+        ''' and shows what the device holds after it.
+        ''' </summary>
+        Private Sub RestoreAuthSetting(ByVal sender As Object, ByVal e As EventArgs) Handles mnuAuthRestore.Click
+            Dim control As New AuthRestore.AuthRestoreControl(Me.TargetDeviceManagementInfo, Me.TargetDevice, Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath)
+            If Not control.Execute() Then Return
+            Me.TargetDeviceManagementInfo = control.ResultManagementInfo
+            Me.TargetDevice = control.ResultDevice
+            BuildFunctionTree()
         End Sub
 
         Private Sub EditMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditAdd.Click, mnuEditModify.Click, mnuEditRemove.Click, mnuEditCopy.Click, mnuEditPaste.Click, mnuEditSearch.Click, mnuEditSetDefault.Click, mnuListColumnSetting.Click

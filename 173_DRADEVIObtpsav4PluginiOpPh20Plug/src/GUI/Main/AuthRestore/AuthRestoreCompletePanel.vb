@@ -75,13 +75,14 @@ Public Class AuthRestoreCompletePanel
                 '失敗していた場合
                 If Me.m_AuthRestoreSetting.EndWithSuccess = False Then
                     ' For the listed error codes the button stays hidden. Any other failure code
-                    ' shows it.
+                    ' shows it. (SdkLib V34 names none of the log errors: these are the five codes
+                    ' the sibling plug-ins hide the button for, 57 to 61.)
                     Select Case Me.m_AuthRestoreSetting.LastErrorInfo
-                        Case CSdkSequence.ESDKLIBERROR.PUB_ERR_SEP_GET_LOG_AUTH_ERROR, _
-                            CSdkSequence.ESDKLIBERROR.PUB_ERR_SEP__GET_LOG_AUTH_ERROR, _
-                            CSdkSequence.ESDKLIBERROR.PUB_ERR_SEP_GET_LOG_3DES_PARAM_ERROR, _
-                            CSdkSequence.ESDKLIBERROR.PUB_ERR_SEP_3DES_MODE_BADPARAM, _
-                            CSdkSequence.ESDKLIBERROR.PUB_ERR_SEP_GET_LOG_OUTPUT_MODE
+                        Case CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHDATA, _
+                            CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHSERVER, _
+                            CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE, _
+                            CSdkSequence.ESDKLIBERROR.CONFLICT_SECURITY_MODE, _
+                            CSdkSequence.ESDKLIBERROR.CONFLICT_MARKETAREA
 
                             Me.btnLog_Acs.Visible = False
                         Case Else

@@ -37,6 +37,7 @@ Namespace GUI.Main.AuthRestore
             Me.Controls.Add(pnlFooter_No)
             Me.Controls.Add(pnlHeader_No)
             lblTitle_No.Text = CResource.GetResource("GUI.Main.AuthRestore.AuthRestoreWizard.pnlHeader_No.lblTitle_No", "", "") ' Restore the auth settings saved on this device
+            Me.AcceptButton = btnNext_Acs
             Me.CancelButton = btnCancel
         End Sub
 

@@ -57,12 +57,12 @@ Namespace GUI.Main.Controls
                     With .ImportLimitSetting
                         ' No row limit applies here. The start row and row count passed in go
                         ' straight to the import.
-                        .Limit = v2.Library.DeviceImportLib.Constant.Fixed.ELimit.None
+                        .Limit = v2.Library.DeviceImportLib.Constant.Fixed.ELimit.LIMIT_NO
                         .ListStartRowCount = intListStartRowCount
                         .ListSelectRowCount = intListSelectRowCount
                     End With
                     '取得対象
-                    .ImportItem = v2.Library.DeviceImportLib.Constant.Fixed.EImportItem.Address
+                    .ImportItem = v2.Library.DeviceImportLib.Constant.Fixed.EImportItem.ABBR
                     With .AbbrRequestItems.SendModeOptions
                         .Email = myParameterInfo.IsSupportEmail(objDeviceInfo)
                         .IFax = myParameterInfo.IsSupportIfax(objDeviceInfo)
@@ -76,7 +76,7 @@ Namespace GUI.Main.Controls
                         .FTP = myParameterInfo.IsSupportFtp(objDeviceInfo, "")
                         .SMB = myParameterInfo.IsSupportSmb(objDeviceInfo, "")
                         .Scanner = False
-                        If (objDeviceInfo.WhatIsMyMarketArea() = v4.DataObjectV34.Device.Common.CEnumDefine.MarketAreaType.MarketAreaType_JP) Then
+                        If (objDeviceInfo.WhatIsMyMarketArea() = v4.DataObjectV34.Device.Common.CEnumDefine.MarketAreaType.Japan) Then
                             .IsJapan = True
                         Else
                             .IsJapan = False
@@ -91,14 +91,14 @@ Namespace GUI.Main.Controls
 
                 'リザルトによる処理
                 Select Case .Result.Status
-                    Case v2.Library.DeviceImportLib.Constant.Fixed.EStatus.Success
+                    Case v2.Library.DeviceImportLib.Constant.Fixed.EStatus.OK
                         Select Case .Result.LimitListSelect
-                            Case v2.Library.DeviceImportLib.Constant.Fixed.ELimitListSelect.First
-                                ' If LimitListSelect is neither First nor Region, this variable
+                            Case v2.Library.DeviceImportLib.Constant.Fixed.ELimitListSelect.START_ROW
+                                ' If LimitListSelect is neither START_ROW nor SELECT_ROW, this variable
                                 ' keeps its default of 0, so the merge starts at the first
                                 ' position.
                                 intFirstAddResultSave = 0
-                            Case v2.Library.DeviceImportLib.Constant.Fixed.ELimitListSelect.Region
+                            Case v2.Library.DeviceImportLib.Constant.Fixed.ELimitListSelect.SELECT_ROW
                                 ' For a region selection, the merge starts at the row the caller
                                 ' selected, not at 0.
                                 intFirstAddResultSave = intSelectRow
@@ -117,9 +117,9 @@ Namespace GUI.Main.Controls
                         Else
                             strResultStyleString = "Message_FailedDataLoad"
                         End If
-                    Case v2.Library.DeviceImportLib.Constant.Fixed.EStatus.Failure
+                    Case v2.Library.DeviceImportLib.Constant.Fixed.EStatus.NONE
                         strResultStyleString = "Message_FailedDataLoad"
-                    Case v2.Library.DeviceImportLib.Constant.Fixed.EStatus.Suspend
+                    Case v2.Library.DeviceImportLib.Constant.Fixed.EStatus.CANCEL
                         strResultStyleString = "Message_CancelDataLoad"
                 End Select
             End With
@@ -156,14 +156,14 @@ Namespace GUI.Main.Controls
                     End If
                     '制限設定
                     With .ImportLimitSetting
-                        .Limit = v2.Library.DeviceImportLib.Constant.Fixed.ELimit.Add
-                        ' With Limit set to Add, the import is capped at the count
+                        .Limit = v2.Library.DeviceImportLib.Constant.Fixed.ELimit.LIMIT_YES
+                        ' With Limit set to LIMIT_YES, the import is capped at the count
                         ' CTrack.GetEmptyCount reports for the current device's authentication
                         ' data, so the import does not bring in more rows than that count.
                         .LimitMaxRowCount = CTrack.GetEmptyCount(objDeviceInfo.DeviceData.Authentication)
                     End With
                     '取得対象
-                    .ImportItem = v2.Library.DeviceImportLib.Constant.Fixed.EImportItem.Card
+                    .ImportItem = v2.Library.DeviceImportLib.Constant.Fixed.EImportItem.TRACK
                     With .TrackRequestItems
                         .TrackTypePassword = myParameterInfo.IsTrackTypePassword(objDeviceInfo)
                         For Each objTrackInfo In objDeviceInfo.DeviceData.Authentication.TrackCollection
@@ -182,7 +182,7 @@ Namespace GUI.Main.Controls
 
                 'リザルトによる処理
                 Select Case .Result.Status
-                    Case v2.Library.DeviceImportLib.Constant.Fixed.EStatus.Success
+                    Case v2.Library.DeviceImportLib.Constant.Fixed.EStatus.OK
                         'インポート
                         objIPhoneTrackCollection = v4.DataConvertV34.UnityToUnity.V20toV34.UserAuth.CTrack.CreateCollection(.Result.DataObject.DeviceData.Authentication.TrackCollection)
 
@@ -200,9 +200,9 @@ Namespace GUI.Main.Controls
                         Else
                             strResultStyleString = "Message_FailedDataLoad"
                         End If
-                    Case v2.Library.DeviceImportLib.Constant.Fixed.EStatus.Failure
+                    Case v2.Library.DeviceImportLib.Constant.Fixed.EStatus.NONE
                         strResultStyleString = "Message_FailedDataLoad"
-                    Case v2.Library.DeviceImportLib.Constant.Fixed.EStatus.Suspend
+                    Case v2.Library.DeviceImportLib.Constant.Fixed.EStatus.CANCEL
                         strResultStyleString = "Message_CancelDataLoad"
                 End Select
             End With
