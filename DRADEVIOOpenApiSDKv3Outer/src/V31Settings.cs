@@ -63,6 +63,10 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 
 namespace DRADEVIO.OpenApiSDKv3.Outer
 {
+	/// <summary>
+	/// The calls of the V3.1 SdkLib (105): the ReferLicence, AuthDevice and HeaderFooter settings, the
+	/// default send setting, the stamp files, users' authentication data and S/MIME certificates.
+	/// </summary>
 	public partial class OpenApiSDKv3
 	{
 		public int Get_ReferLicence_Setting(ref cGetReferLicenceSettingOPData opData, ref int err)

@@ -19,7 +19,7 @@ Namespace ComSequence
     ''' </summary>
     Public Class CChangeAuthModeWriteSequence
         Inherits CSdkSequence
-        Implements DRADEVIO.bt.psa.v2.Interface.ComSequence.IComExecutable
+        Implements IComExecutable
 
 
         Public Event OnProgress(ByVal percentage As Integer)
@@ -37,7 +37,7 @@ Namespace ComSequence
             m_targetDevice = _TargetDevice
         End Sub
 
-        Public Sub Execute() Implements DRADEVIO.bt.psa.v2.Interface.ComSequence.IComExecutable.Execute
+        Public Sub Execute() Implements IComExecutable.Execute
             ' Lets the form repaint before the blocking device work starts on this thread.
             Application.DoEvents()
             RaiseEvent NextProgress(10)
@@ -353,9 +353,9 @@ Namespace ComSequence
             Dim bConvertMode As Boolean = False
             Dim OldMode As CAuthSetting.ETrackModeSimple = device.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode
             Dim NewMode As CAuthSetting.ETrackModeSimple = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
-            If OldMode = CAuthSetting.ETrackModeSimple.Off AndAlso NewMode = CAuthSetting.ETrackModeSimple.[On] Then
+            If OldMode = CAuthSetting.ETrackModeSimple.Account AndAlso NewMode = CAuthSetting.ETrackModeSimple.Password Then
                 bConvertMode = True
-            ElseIf OldMode = CAuthSetting.ETrackModeSimple.[On] AndAlso NewMode = CAuthSetting.ETrackModeSimple.Off Then
+            ElseIf OldMode = CAuthSetting.ETrackModeSimple.Password AndAlso NewMode = CAuthSetting.ETrackModeSimple.Account Then
 
                 bConvertMode = True
             End If
@@ -368,7 +368,7 @@ Namespace ComSequence
 
             Dim i As Integer = 0
             While i < trackInfos.Count
-                If NewMode = CAuthSetting.ETrackModeSimple.Off Then
+                If NewMode = CAuthSetting.ETrackModeSimple.Account Then
                     trackInfos.Item(i).TrackSetting.TrackName = trackInfos.Item(i).TrackSetting.TrackPassword
                     trackInfos.Item(i).TrackSetting.TrackInfo = ""
                 Else
@@ -474,7 +474,7 @@ Namespace ComSequence
 
                 oTrackInfoCollection(CollectNo).TrackSetting.TrackID = strTrackID
                 oTrackInfoCollection(CollectNo).TrackCounter.TrackID = strTrackID
-                oTrackInfoCollection(CollectNo).EditFlag = CEnumDefine.EEditFlag.Update
+                oTrackInfoCollection(CollectNo).EditFlag = CEnumDefine.EEditFlag.Modified
 
                 oTrackIDLinkTable(currentTrackID) = strTrackID
             Next
@@ -515,11 +515,11 @@ Namespace ComSequence
                 Dim strAuthNo As String = (CollectNo + 1).ToString
                 oUserInfoCollection(CollectNo).AuthUserSetting.AuthNo = strAuthNo
                 oUserInfoCollection(CollectNo).AuthCounter.AuthNo = strAuthNo
-                oUserInfoCollection(CollectNo).EditFlag = CEnumDefine.EEditFlag.Update
+                oUserInfoCollection(CollectNo).EditFlag = CEnumDefine.EEditFlag.Modified
             Next
         End Sub
 
-        Public Property Device() As CDevice Implements DRADEVIO.bt.psa.v2.Interface.ComSequence.IComExecutable.Device
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get
@@ -528,13 +528,13 @@ Namespace ComSequence
             End Set
         End Property
 
-        Public ReadOnly Property ExecuteResult() As Boolean Implements DRADEVIO.bt.psa.v2.Interface.ComSequence.IComExecutable.ExecuteResult
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get
         End Property
 
-        Public Property LastErrorInfo() As ESDKLIBERROR
+        Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return m_LastError
             End Get
@@ -543,7 +543,7 @@ Namespace ComSequence
             End Set
         End Property
 
-        Public Property Parent() As Form Implements DRADEVIO.bt.psa.v2.Interface.ComSequence.IComExecutable.Parent
+        Public Property Parent() As Form Implements IComExecutable.Parent
             Get
                 Return m_Parent
             End Get
@@ -552,9 +552,9 @@ Namespace ComSequence
             End Set
         End Property
 
-        Public Event PauseProgress As IComExecutable.PauseProgressEventHandler Implements DRADEVIO.bt.psa.v2.Interface.ComSequence.IComExecutable.PauseProgress
-        Public Event TakEnd As IComExecutable.TakEndEventHandler
-        Public Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements DRADEVIO.bt.psa.v2.Interface.ComSequence.IComExecutable.DeviceManagementInfo
+        Public Event PauseProgress As IComExecutable.PauseProgressEventHandler Implements IComExecutable.PauseProgress
+        Public Event TakEnd As IComExecutable.TakEndEventHandler Implements IComExecutable.TakEnd
+        Public Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get
                 Return m_DeviceManagementInfo
             End Get
@@ -563,7 +563,7 @@ Namespace ComSequence
             End Set
         End Property
 
-        Public Property LastSdkErrorInfo() As Integer Implements DRADEVIO.bt.psa.v2.Interface.ComSequence.IComExecutable.LastSdkErrorInfo
+        Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 Return m_LastSdkError
             End Get
@@ -572,7 +572,7 @@ Namespace ComSequence
             End Set
         End Property
 
-        Public Event NextProgress As IComExecutable.NextProgressEventHandler Implements DRADEVIO.bt.psa.v2.Interface.ComSequence.IComExecutable.NextProgress
+        Public Event NextProgress As IComExecutable.NextProgressEventHandler Implements IComExecutable.NextProgress
 
         ''' <summary>
         ''' True when any of full backup, user settings or security settings is set to load fully
@@ -618,7 +618,7 @@ Namespace ComSequence
             RaiseEvent PauseProgress(True)
         End Sub
 
-        Public ReadOnly Property LogFileName() As String Implements DRADEVIO.bt.psa.v2.Interface.ComSequence.IComExecutable.LogFileName
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 ' An empty name means no logger exists yet.
                 If myLogger Is Nothing Then

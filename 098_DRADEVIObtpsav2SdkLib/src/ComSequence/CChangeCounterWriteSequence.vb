@@ -431,7 +431,7 @@ Namespace ComSequence
                 Dim newTrackID As String = (index + 1).ToString
                 oTrackInfoCollection.Item(index).TrackSetting.TrackID = newTrackID
                 oTrackInfoCollection.Item(index).TrackCounter.TrackID = newTrackID
-                oTrackInfoCollection.Item(index).EditFlag = CEnumDefine.EEditFlag.EDIT
+                oTrackInfoCollection.Item(index).EditFlag = CEnumDefine.EEditFlag.Modified
                 oTrackIDLinkTable(oldTrackID) = newTrackID
             Next
         End Sub
@@ -451,7 +451,7 @@ Namespace ComSequence
                 Dim AuthNo As String = (index + 1).ToString
                 oUserInfoCollection.Item(index).AuthUserSetting.AuthNo = AuthNo
                 oUserInfoCollection.Item(index).AuthCounter.AuthNo = AuthNo
-                oUserInfoCollection.Item(index).EditFlag = CEnumDefine.EEditFlag.EDIT
+                oUserInfoCollection.Item(index).EditFlag = CEnumDefine.EEditFlag.Modified
             Next
         End Sub
 
@@ -471,7 +471,7 @@ Namespace ComSequence
             End Get
         End Property
 
-        Public Property LastErrorInfo() As ESDKLIBERROR
+        Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return m_LastError
             End Get
@@ -490,7 +490,7 @@ Namespace ComSequence
         End Property
 
         Public Event PauseProgress As IComExecutable.PauseProgressEventHandler Implements IComExecutable.PauseProgress
-        Public Event TakEnd As IComExecutable.TakEndEventHandler
+        Public Event TakEnd As IComExecutable.TakEndEventHandler Implements IComExecutable.TakEnd
         Public Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get
                 Return m_DeviceManagementInfo

@@ -153,7 +153,7 @@ Public Class CDateTimeSetSequence
 		End Get
 	End Property
 	' ブロック実行で発生した可能性のある例外
-	Public Property LastErrorInfo() As ESDKLIBERROR
+	Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
 		Get
 			Return m_LastError
 		End Get

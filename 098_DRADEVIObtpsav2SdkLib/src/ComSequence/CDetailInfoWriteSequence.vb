@@ -363,7 +363,7 @@ Namespace ComSequence
             End Get
         End Property
 
-        Public Property LastErrorInfo() As ESDKLIBERROR
+        Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return m_LastError
             End Get
@@ -497,7 +497,7 @@ Namespace ComSequence
             Dim _DeleteTrackList As CTrackInfoCollection = CAuthDataUtility.CreateDeleteTrackList(m_targetDevice)
 
             ' 認証方式、カウント有無の設定　
-            If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Change_Status Then
+            If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Modified Then
                 If Not SetAuthPermanentSetting(m_targetDevice) Then
                     LastError = ESDKLIBERROR.SET_AUTHSETTING
                     Return False
@@ -751,7 +751,7 @@ Namespace ComSequence
             Dim _hash As New Hashtable
             Dim _boxInfo As CBoxInfo
             Dim _oldKey As String
-            Dim _abbr As CAbbr
+            Dim _abbr As Device.Address.CAbbr
 
             ' Nothing or an empty box list is a no-op; linkList is not read.
             If boxList Is Nothing Then
@@ -780,7 +780,7 @@ Namespace ComSequence
             Dim _hash As New Hashtable
             Dim _boxInfo As CBoxInfo
             Dim _oldKey As String
-            Dim _PK As CProgramKey
+            Dim _PK As Device.Address.CProgramKey
 
             If boxList Is Nothing Then
                 Return

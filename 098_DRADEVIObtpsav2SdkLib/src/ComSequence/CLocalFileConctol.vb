@@ -131,21 +131,21 @@ Public Class CLocalFileConctol
             For no = 1 To 2000 Step 1
                 _Abbr = New Device.Address.CAbbr
                 _Abbr.AbbrNo = no.ToString("D3")
-                _Abbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add
+                _Abbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                 .AbbrCollection.Add(_Abbr.Copy)
             Next
             ' 100 groups to match GroupAbbrConfiguration.MaxValue, numbered "001" to "100".
             For no = 1 To 100 Step 1
                 _GroupAbbr = New Device.Address.CGroupAbbr
                 _GroupAbbr.GroupAbbrNo = no.ToString("D3")
-                _GroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add
+                _GroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                 .GroupAbbrCollection.Add(_GroupAbbr.Copy)
             Next
             ' 400 keys to match ProgramKeyConfiguration.MaxValue, numbered "001" to "400".
             For no = 1 To 400 Step 1
                 _ProgramKey = New Device.Address.CProgramKey
                 _ProgramKey.KeyNo = no.ToString("D3")
-                _ProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add
+                _ProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                 .ProgramKeyCollection.Add(_ProgramKey.Copy)
             Next
         End With
@@ -206,12 +206,12 @@ Public Class CLocalFileConctol
         For i As Integer = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1 Step 1
             _Abbr = _Device.DeviceData.Address.AbbrCollection(i)
             Select Case _Abbr.EditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.Add, Device.Common.CEnumDefine.EEditFlag.check
-                    _Abbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Delete
-                Case Device.Common.CEnumDefine.EEditFlag.Delete
+                Case Device.Common.CEnumDefine.EEditFlag.Appended
+                    _Abbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case Device.Common.CEnumDefine.EEditFlag.Deleted
                     Dim _AbbrWorkAdd As Device.Address.CAbbr = New Device.Address.CAbbr
                     _AbbrWorkAdd.AbbrNo = _Abbr.AbbrNo
-                    _AbbrWorkAdd.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotExec
+                    _AbbrWorkAdd.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     _Abbr = _AbbrWorkAdd
             End Select
             ' Writing back matters for the Delete case, where _Abbr now refers to the new blank
@@ -224,12 +224,12 @@ Public Class CLocalFileConctol
         For i As Integer = 0 To _Device.DeviceData.Address.GroupAbbrCollection.Count - 1 Step 1
             _GroupAbbr = _Device.DeviceData.Address.GroupAbbrCollection(i)
             Select Case _GroupAbbr.EditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.Add, Device.Common.CEnumDefine.EEditFlag.check
-                    _GroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Delete
-                Case Device.Common.CEnumDefine.EEditFlag.Delete
+                Case Device.Common.CEnumDefine.EEditFlag.Appended
+                    _GroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case Device.Common.CEnumDefine.EEditFlag.Deleted
                     Dim _GroupWorkAdd As Device.Address.CGroupAbbr = New Device.Address.CGroupAbbr
                     _GroupWorkAdd.GroupAbbrNo = _GroupAbbr.GroupAbbrNo
-                    _GroupWorkAdd.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotExec
+                    _GroupWorkAdd.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     _GroupAbbr = _GroupWorkAdd
             End Select
             ' Stores the replacement object from the Delete case back into the list.
@@ -241,12 +241,12 @@ Public Class CLocalFileConctol
         For i As Integer = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1 Step 1
             _ProgramKey = _Device.DeviceData.Address.ProgramKeyCollection(i)
             Select Case _ProgramKey.EditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.Add, Device.Common.CEnumDefine.EEditFlag.check
-                    _ProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Delete
-                Case Device.Common.CEnumDefine.EEditFlag.Delete
+                Case Device.Common.CEnumDefine.EEditFlag.Appended
+                    _ProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case Device.Common.CEnumDefine.EEditFlag.Deleted
                     Dim _ProgramAdd As Device.Address.CProgramKey = New Device.Address.CProgramKey
                     _ProgramAdd.KeyNo = _ProgramKey.KeyNo
-                    _ProgramAdd.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotExec
+                    _ProgramAdd.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     _ProgramKey = _ProgramAdd
             End Select
             ' Stores the replacement object from the Delete case back into the list.
@@ -262,8 +262,8 @@ Public Class CLocalFileConctol
         For i As Integer = _Device.DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
             _UserInfo = _Device.DeviceData.Authentication.UserCollection(i)
             Select Case _UserInfo.EditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.Add, Device.Common.CEnumDefine.EEditFlag.check, Device.Common.CEnumDefine.EEditFlag.Delete
-                    _UserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Delete
+                Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Deleted
+                    _UserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
             End Select
             _Device.DeviceData.Authentication.UserCollection(i) = _UserInfo
         Next
@@ -272,7 +272,7 @@ Public Class CLocalFileConctol
         For i As Integer = _Device.DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
             _UserInfo = _Device.DeviceData.Authentication.UserCollection(i)
             Select Case _UserInfo.EditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.Delete
+                Case Device.Common.CEnumDefine.EEditFlag.Deleted
                     ' The loop runs from the end, so RemoveAt only shifts entries already visited.
                     _Device.DeviceData.Authentication.UserCollection.RemoveAt(i)
                 Case Else
@@ -292,8 +292,8 @@ Public Class CLocalFileConctol
         For i As Integer = _Device.DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
             _Track = _Device.DeviceData.Authentication.TrackCollection(i)
             Select Case _Track.EditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.Add, Device.Common.CEnumDefine.EEditFlag.check, Device.Common.CEnumDefine.EEditFlag.Delete
-                    _Track.EditFlag = Device.Common.CEnumDefine.EEditFlag.Delete
+                Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Deleted
+                    _Track.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
             End Select
             _Device.DeviceData.Authentication.TrackCollection(i) = _Track
         Next
@@ -301,7 +301,7 @@ Public Class CLocalFileConctol
         For i As Integer = _Device.DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
             _Track = _Device.DeviceData.Authentication.TrackCollection(i)
             Select Case _Track.EditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.Delete
+                Case Device.Common.CEnumDefine.EEditFlag.Deleted
                     ' Backward loop, so removing a track leaves the indexes still to visit in
                     ' place.
                     _Device.DeviceData.Authentication.TrackCollection.RemoveAt(i)

@@ -381,7 +381,7 @@ Namespace ComSequence
             ' refilled by the converter on each pass.
             ipData.CreateCondition.Auto = False
             ipData.CreateCondition.OverWrite = True
-            ipData.Abbr = New cAbbr
+            ipData.Abbr = New Struct.cAbbr
             ipData.RegistPassword = True
 
             For i As Integer = 0 To _AbbrList.Count - 1
@@ -414,7 +414,7 @@ Namespace ComSequence
             Dim ipData As New cRegistAbbrIPData
             Dim opData As New cRegistAbbrOPData
             Dim r As Boolean = False
-            Dim copy As CAbbr
+            Dim copy As Device.Address.CAbbr
 
             ' _result is cleared before the Nothing check. A Nothing list leaves it empty and
             ' returns False, while an empty list leaves it empty and returns True.
@@ -425,7 +425,7 @@ Namespace ComSequence
 
             ipData.CreateCondition.Auto = False
             ipData.CreateCondition.OverWrite = True
-            ipData.Abbr = New cAbbr
+            ipData.Abbr = New Struct.cAbbr
             ipData.RegistPassword = True
 
             ' r is reset again for each entry below, so its value here only matters when the list
@@ -453,27 +453,27 @@ Namespace ComSequence
                 Select Case SdkError
                     Case 1
                         '成功の場合
-                        copy.EditFlag = CEnumDefine.EEditFlag.Normal
+                        copy.EditFlag = CEnumDefine.EEditFlag.Registered
                         r = True
 
                     Case 10
                         '既に登録されている場合
-                        copy.EditFlag = CEnumDefine.EEditFlag.NoEdit
+                        copy.EditFlag = CEnumDefine.EEditFlag.Registered
 
                     Case 4
                         '登録スロットがフルの場合
-                        copy.EditFlag = CEnumDefine.EEditFlag.NoEdit
+                        copy.EditFlag = CEnumDefine.EEditFlag.Registered
 
                     Case 7
                         'どこかでエラー
-                        copy.EditFlag = CEnumDefine.EEditFlag.NoEdit
+                        copy.EditFlag = CEnumDefine.EEditFlag.Registered
 
                     Case 8
                         'アドレス帳ファイルロック中
-                        copy.EditFlag = CEnumDefine.EEditFlag.NoEdit
+                        copy.EditFlag = CEnumDefine.EEditFlag.Registered
 
                     Case Else
-                        copy.EditFlag = CEnumDefine.EEditFlag.NoEdit
+                        copy.EditFlag = CEnumDefine.EEditFlag.Registered
 
                         LastSdkError = SdkError
                         Me.log("RegistAbbr", False, copy.Name)
@@ -515,7 +515,7 @@ Namespace ComSequence
 
             ipData.CreateCondition.Auto = False
             ipData.CreateCondition.OverWrite = True
-            ipData.GroupAbbr = New cGroupAbbr
+            ipData.GroupAbbr = New Struct.cGroupAbbr
 
             ' Unlike RegistAbbr, this stops at the first failing group, and groups registered
             ' before it stay on the device. The list is not checked for Nothing, so callers must

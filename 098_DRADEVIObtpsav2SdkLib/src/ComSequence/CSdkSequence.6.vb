@@ -65,28 +65,28 @@ Namespace ComSequence
                 Select Case sdkResult
                     Case eComResultInfo.RESULTREWRITED
                         '追加属性
-                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
                         retVal = True
                     Case eComResultInfo.RESULTHISTORYREWRITED
                         '追加属性
-                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.INSERT
+                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
                     Case eComResultInfo.RESULTHISTORYMEMORYLACK
                         '追加属性
-                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.INSERT
+                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
                     Case eComResultInfo.RESULTMEMORYLACK
                         '追加属性
-                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.INSERT
+                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
                     Case eComResultInfo.RESULTNOCREATE
                         '追加属性
-                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.INSERT
+                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
                     Case eComResultInfo.NONE
                         '追加属性
-                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.INSERT
+                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
 
                     ' On abort, entries already added stay in _result, and the failing entry is
                     ' not added. Nothing already written to the device is undone here.
                     Case Else
-                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.INSERT
+                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
                         'SdkError時には関数自体が失敗する
                         Me.LastSdkError = sdkResult
 
@@ -198,26 +198,26 @@ Namespace ComSequence
                 Select Case sdkResult
                     Case eComResultInfo.RESULTREWRITED
                         '追加属性
-                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
                         retVal = True
                     Case eComResultInfo.RESULTHISTORYREWRITED
                         '追加属性
-                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.INSERT
+                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
                     Case eComResultInfo.RESULTHISTORYMEMORYLACK
                         '追加属性
-                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.INSERT
+                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
                     Case eComResultInfo.RESULTMEMORYLACK
                         '追加属性
-                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.INSERT
+                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
                     Case eComResultInfo.RESULTNOCREATE
                         '追加属性
-                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.INSERT
+                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
                     Case eComResultInfo.NONE
                         '追加属性
-                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.INSERT
+                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
 
                     Case Else
-                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.INSERT
+                        pTmpenbb.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
                         'SdkError時には関数自体が失敗する
                         Me.LastSdkError = sdkResult
                         log("RegistProgramKey", False, _ProgramKeyList(i).Name)
@@ -547,7 +547,7 @@ Namespace ComSequence
 
                 ' Here auto-numbering depends on EditFlag ADD rather than on the AuthNo value, so
                 ' an ADD user with a valid number still gets a device-assigned one.
-                If _UserInfoCollection.Item(i).EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.ADD Then
+                If _UserInfoCollection.Item(i).EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     cResist.CreateCondition.Auto = True
                     cResist.UserAuthSetting.AuthNo = 1
                 Else

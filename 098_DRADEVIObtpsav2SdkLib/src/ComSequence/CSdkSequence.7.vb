@@ -12,10 +12,6 @@ Partial Public Class CSdkSequence
 
 #Region "Protected Method Variables"
 
-    ''' <summary>
-    ''' Sent as BackUpPassword with every counter write that has BackUp enabled.
-    ''' </summary>
-    Protected Const BACKUP_PASSWORD As String = "YOUR_BACKUP_PASSWORD"
 #End Region
 
 #Region "Methods"
@@ -364,7 +360,7 @@ Partial Public Class CSdkSequence
             cuaipd.TrackSetting.EnableTrackPassword = True
             ' Only items flagged AddItem are sent for creation. Every other item has Auto set to
             ' False so that the existing track is overwritten.
-            If _TrackInfoCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.AddItem Then
+            If _TrackInfoCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.Appended Then
                 cuaipd.CreateCondition.Auto = True
                 cuaipd.TrackSetting.TrackID = 1
             Else

@@ -237,10 +237,10 @@ Namespace ComSequence
     ''' UserAndTrack makes both this check and isTrackManagementOn return True.
     ''' </summary>
     Protected Function isUserAuthOn(ByVal target As CAuthSetting) As Boolean
-      If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.User Then
+      If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuth Then
         Return True
       End If
-      If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAndTrack Then
+      If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
         Return True
       End If
       Return False
@@ -265,13 +265,13 @@ Namespace ComSequence
     ''' Track, TrackNoPassword and UserAndTrack all count as track management on.
     ''' </summary>
     Protected Function isTrackManagementOn(ByVal target As CAuthSetting) As Boolean
-      If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.Track Then
+      If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackAccount Then
         Return True
       End If
-      If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackNoPassword Then
+      If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
         Return True
       End If
-      If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAndTrack Then
+      If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
         Return True
       End If
       Return False
@@ -406,6 +406,11 @@ Namespace ComSequence
       End Select
       Return bModified
     End Function
+
+    ''' <summary>A success entry (as log(sResourceID, True)).</summary>
+    Protected Sub log(ByVal sResourceID As String)
+      log(sResourceID, True)
+    End Sub
 
     ''' <summary>
     ''' Builds "header:message". The header is the success or failure text, and the message is the

@@ -42,8 +42,6 @@ Namespace ComSequence
         Protected Const CREATE_BOX_AT_ONE_TIME_MAX As Int32 = 100
 
 
-        <System.CLSCompliant(False)> _
-        Protected m_sdk As DRADEVIO.OpenApiSDKv3.Outer.OpenApiSDKv3_KM
         Protected m_LogFolder As String
         Protected m_DataFolder As String
         Public LastOapError_FaultRequest As String = ""
@@ -198,7 +196,7 @@ Namespace ComSequence
             If m_targetDevice.DeviceVersionInf.OpenApiVersionInf.SupportVersion Is Nothing Then Return False
             If m_targetDevice.DeviceVersionInf.OpenApiVersionInf.SupportVersion.Count = 0 Then Return False
 
-            Dim cuser As COpenAPISupportVersion = m_targetDevice.DeviceVersionInf.OpenApiVersionInf.SupportVersion(0)
+            Dim cuser As Device.Version.COpenAPISupportVersion = m_targetDevice.DeviceVersionInf.OpenApiVersionInf.SupportVersion(0)
             Dim versionString As String = cuser.ProtocolVersion.Major & "." & cuser.ProtocolVersion.Minor
 
             For Each targetVal As String In CSdkConst.TargetOAPVersions

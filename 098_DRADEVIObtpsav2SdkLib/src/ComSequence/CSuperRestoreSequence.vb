@@ -498,7 +498,7 @@ Namespace ComSequence
         End Property
 
 
-        Public Shadows Property LastErrorInfo As ESDKLIBERROR
+        Public Shadows Property LastErrorInfo As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return m_LastError
             End Get

@@ -30,8 +30,8 @@ Namespace Converter
                 Dim sdkAbbr As SDKConvert.cAbbr = DirectCast(source(count), SDKConvert.cAbbr)
                 Dim destAbbr As DeviceData.Address.CAbbr = New DeviceData.Address.CAbbr
                 'CFromSdkConverterを使う
-                destAbbr = DirectCast(CFromSdkConverter.CopyToDataObject(sdkAbbr, destAbbr), DeviceData.Address.CAbbr)
-                destAbbr.EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.EditFlag_Save
+                destAbbr = DirectCast(CFromSdkConverter.CopyToDataObject(sdkAbbr, CObj(destAbbr)), DeviceData.Address.CAbbr)
+                destAbbr.EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.Registered
                 ' The key is boxed as Int32 so that ContainsKey(count) with an Integer finds it;
                 ' keying by the string AbbrNo or by another integer type would never match, and
                 ' every slot would come out as a blank new entry. A second entry with the same
@@ -48,7 +48,7 @@ Namespace Converter
                     'アドレス帳未登録の場合
                     Dim destAbbr As DeviceData.Address.CAbbr = New DeviceData.Address.CAbbr
                     destAbbr.AbbrNo = count.ToString
-                    destAbbr.EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.EditFlag_NewEntry
+                    destAbbr.EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.NotRegistered
                     dest.Add(destAbbr)
                 End If
             Next
@@ -76,7 +76,7 @@ Namespace Converter
                 destGroupAbbr.GroupAbbrNo = sdkGroupAbbr.GroupAbbrNo.ToString
                 destGroupAbbr.Name = sdkGroupAbbr.Name
                 destGroupAbbr.SendGroup = sdkGroupAbbr.SendGroup.ToString
-                destGroupAbbr.EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.EditFlag_Save
+                destGroupAbbr.EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.Registered
                 ' AbbrNoList.AbbrNo must be a non-null array; an empty array adds no members to
                 ' the group.
                 For n As Integer = 0 To (sdkGroupAbbr.AbbrNoList.AbbrNo.Length - 1)
@@ -93,7 +93,7 @@ Namespace Converter
                 Else
                     'アドレス帳未登録の場合
                     Dim sdkGroupAbbr As New DeviceData.Address.CGroupAbbr
-                    sdkGroupAbbr.EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.EditFlag_NewEntry
+                    sdkGroupAbbr.EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.NotRegistered
                     sdkGroupAbbr.GroupAbbrNo = count.ToString
                     dest.Add(sdkGroupAbbr)
                 End If
@@ -118,9 +118,9 @@ Namespace Converter
                 Dim sdkProgramKey As SDKConvert.cProgramKey = DirectCast(source(count), SDKConvert.cProgramKey)
                 Dim destProgramKey As DeviceData.Address.CProgramKey = New DeviceData.Address.CProgramKey
                 'CFromSdkConverterを使う
-                destProgramKey = DirectCast(CFromSdkConverter.CopyToDataObject(sdkProgramKey, destProgramKey), DeviceData.Address.CProgramKey)
+                destProgramKey = DirectCast(CFromSdkConverter.CopyToDataObject(sdkProgramKey, CObj(destProgramKey)), DeviceData.Address.CProgramKey)
 
-                destProgramKey.EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.EditFlag_Save
+                destProgramKey.EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.Registered
 				' This runs after CopyToDataObject so that it replaces the SDK size name just
 				' copied; for example "Item11x15" becomes "11x15". A name not in sizeCodeHash is
 				' kept as it is.
@@ -137,7 +137,7 @@ Namespace Converter
                     'アドレス帳未登録の場合
                     Dim destProgramKey As DeviceData.Address.CProgramKey = New DeviceData.Address.CProgramKey
                     destProgramKey.KeyNo = count.ToString
-                    destProgramKey.EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.EditFlag_NewEntry
+                    destProgramKey.EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.NotRegistered
                     dest.Add(destProgramKey)
                 End If
             Next
@@ -150,24 +150,24 @@ Namespace Converter
                                     , ByRef dest As DeviceData.Address.CProgramKey)
             ' dest must not be Nothing. Only the configuration parts assigned here are replaced,
             ' and all other members of dest keep their values.
-            dest.JobCommonConfiguration = DirectCast(CFromSdkConverter.CopyToDataObject(source.JobCommonConfiguration, dest.JobCommonConfiguration) _
+            dest.JobCommonConfiguration = DirectCast(CFromSdkConverter.CopyToDataObject(source.JobCommonConfiguration, CObj(dest.JobCommonConfiguration)) _
                                     , DeviceData.Address.Parameter.CJobCommonConfiguration)
-            dest.ScanConfiguration = DirectCast(CFromSdkConverter.CopyToDataObject(source.ScanConfiguration, dest.ScanConfiguration) _
+            dest.ScanConfiguration = DirectCast(CFromSdkConverter.CopyToDataObject(source.ScanConfiguration, CObj(dest.ScanConfiguration)) _
                         , DeviceData.Address.Parameter.CScanConfiguration)
-            dest.SendConfiguration = DirectCast(CFromSdkConverter.CopyToDataObject(source.SendConfiguration, dest.SendConfiguration) _
+            dest.SendConfiguration = DirectCast(CFromSdkConverter.CopyToDataObject(source.SendConfiguration, CObj(dest.SendConfiguration)) _
                         , DeviceData.Address.Parameter.CSendConfiguration)
         End Sub
 
 		<System.CLSCompliant( False )> _
         Public Shared Sub SetToDefaultFaxJobSettingFromSdk(ByRef source As SDKConvert.cFaxJobInf _
                                         , ByRef dest As DeviceData.Address.CProgramKey)
-            dest.JobCommonConfiguration = DirectCast(CFromSdkConverter.CopyToDataObject(source.JobCommonConfiguration, dest.JobCommonConfiguration) _
+            dest.JobCommonConfiguration = DirectCast(CFromSdkConverter.CopyToDataObject(source.JobCommonConfiguration, CObj(dest.JobCommonConfiguration)) _
                                       , DeviceData.Address.Parameter.CJobCommonConfiguration)
-            dest.ScanConfiguration = DirectCast(CFromSdkConverter.CopyToDataObject(source.ScanConfiguration, dest.ScanConfiguration) _
+            dest.ScanConfiguration = DirectCast(CFromSdkConverter.CopyToDataObject(source.ScanConfiguration, CObj(dest.ScanConfiguration)) _
                             , DeviceData.Address.Parameter.CScanConfiguration)
-            dest.SendConfiguration = DirectCast(CFromSdkConverter.CopyToDataObject(source.SendConfiguration, dest.SendConfiguration) _
+            dest.SendConfiguration = DirectCast(CFromSdkConverter.CopyToDataObject(source.SendConfiguration, CObj(dest.SendConfiguration)) _
                             , DeviceData.Address.Parameter.CSendConfiguration)
-            dest.FaxConfiguration = DirectCast(CFromSdkConverter.CopyToDataObject(source.FaxConfiguration, dest.FaxConfiguration) _
+            dest.FaxConfiguration = DirectCast(CFromSdkConverter.CopyToDataObject(source.FaxConfiguration, CObj(dest.FaxConfiguration)) _
                             , DeviceData.Address.Parameter.CFaxConfiguration)
 
         End Sub
@@ -176,25 +176,25 @@ Namespace Converter
 		Public Shared Sub SetToScanSettingFromSdk( ByVal source As SDKConvert.cScanPermanentInf, ByRef dest As DeviceData.AdminSetting.Permanent.CScan )
 			' Subject and content entries are marked by IsEntry. Prefix and suffix entries are
 			' marked by whether their text is empty.
-			dest = DirectCast( CFromSdkConverter.CopyToDataObject( source, dest ), DeviceData.AdminSetting.Permanent.CScan )
+			dest = DirectCast( CFromSdkConverter.CopyToDataObject(source, CObj(dest)), DeviceData.AdminSetting.Permanent.CScan )
 
 			'エディットフラグの設定
 			Dim count As Integer
 			'Subjectの設定
 			For count = 0 To dest.SubjectSettingList.Count - 1
 				If dest.SubjectSettingList( count ).IsEntry = True Then
-					dest.SubjectSettingList( count ).EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.EditFlag_Save
+					dest.SubjectSettingList( count ).EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.Registered
 				Else
-					dest.SubjectSettingList( count ).EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.EditFlag_NewEntry
+					dest.SubjectSettingList( count ).EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.NotRegistered
 				End If
 			Next
 
 			'Contentの設定
 			For count = 0 To dest.ContentSettingList.Count - 1
 				If dest.ContentSettingList( count ).IsEntry = True Then
-					dest.ContentSettingList( count ).EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.EditFlag_Save
+					dest.ContentSettingList( count ).EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.Registered
 				Else
-					dest.ContentSettingList( count ).EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.EditFlag_NewEntry
+					dest.ContentSettingList( count ).EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.NotRegistered
 				End If
 			Next
 
@@ -203,9 +203,9 @@ Namespace Converter
 			For count = 0 To dest.PrefixSettingList.Count - 1
 				'値がとれていない場合はNewEntry,それ以外はSave
 				If dest.PrefixSettingList( count ).Prefix Is Nothing OrElse "".Equals( dest.PrefixSettingList( count ).Prefix ) Then
-					dest.PrefixSettingList( count ).EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.EditFlag_NewEntry
+					dest.PrefixSettingList( count ).EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.NotRegistered
 				Else
-					dest.PrefixSettingList( count ).EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.EditFlag_Save
+					dest.PrefixSettingList( count ).EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.Registered
 				End If
 			Next
 
@@ -213,9 +213,9 @@ Namespace Converter
 			For count = 0 To dest.SuffixSettingList.Count - 1
 				'値がとれていない場合はNewEntry,それ以外はSave
 				If dest.SuffixSettingList( count ).Suffix Is Nothing OrElse "".Equals( dest.SuffixSettingList( count ).Suffix ) Then
-					dest.SuffixSettingList( count ).EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.EditFlag_NewEntry
+					dest.SuffixSettingList( count ).EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.NotRegistered
 				Else
-					dest.SuffixSettingList( count ).EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.EditFlag_Save
+					dest.SuffixSettingList( count ).EditFlag = DeviceData.Common.CEnumDefine.EEditFlag.Registered
 				End If
 			Next
 
@@ -268,7 +268,7 @@ Namespace Converter
             For count As Integer = 0 To source.Count - 1
                 Dim sdkBox As SDKConvert.cUserBoxInf = DirectCast(source(count), SDKConvert.cUserBoxInf)
                 Dim destBox As New DeviceData.Box.CBoxInfo
-                destBox = DirectCast(CFromSdkConverter.CopyToDataObject(sdkBox, destBox), DeviceData.Box.CBoxInfo)
+                destBox = DirectCast(CFromSdkConverter.CopyToDataObject(sdkBox, CObj(destBox)), DeviceData.Box.CBoxInfo)
                 dest.Add(destBox)
             Next
 

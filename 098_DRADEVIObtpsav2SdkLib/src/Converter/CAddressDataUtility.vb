@@ -39,16 +39,16 @@ Namespace Converter
                 current = currentList.Item(i)
 
                 Select Case current.EditFlag
-                    Case EEditFlag.NG
+                    Case EEditFlag.OnError
                         '何もしない
-                    Case EEditFlag.ADD, EEditFlag.UPDATE
+                    Case EEditFlag.Appended, EEditFlag.Modified
                         '追加、変更の場合、データを残す
                         wList.Add(current.Copy)
                     ' Entries flagged DELETED, or with any flag not listed here, are never
                     ' registered.
-                    Case EEditFlag.NONE
+                    Case EEditFlag.Registered
                         '変更なしの場合
-                        If otherCurrent.EditFlag = EEditFlag.NG Then
+                        If otherCurrent.EditFlag = EEditFlag.OnError Then
                             '登録前にポリシーがNGだった場合、変更無しとする
                             wList.Add(current.Copy)
                         End If
@@ -77,7 +77,7 @@ Namespace Converter
                 Dim c As DataObject.Device.Address.CAbbr = list.Item(i)
 
                 Select Case c.EditFlag
-                    Case EEditFlag.ADD, EEditFlag.UPDATE
+                    Case EEditFlag.Appended, EEditFlag.Modified
                         ' Equals is case-sensitive, so only the exact text "Box" selects the box
                         ' send mode.
                         If c.SendConfiguration.AddressInfo.SendMode.Equals("Box") Then
@@ -119,7 +119,7 @@ Namespace Converter
                 Dim g As DataObject.Device.Address.CProgramKey = list.Item(i)
 
                 Select Case g.EditFlag
-                    Case EEditFlag.ADD, EEditFlag.UPDATE
+                    Case EEditFlag.Appended, EEditFlag.Modified
                         If g.SendConfiguration.AddressInfo.SendMode.Equals("Box") Then
                             If g.SendConfiguration.AddressInfo.BoxMode.BoxID Is Nothing OrElse g.SendConfiguration.AddressInfo.BoxMode.BoxID.Equals("") Then
                                 boxInf = New DataObject.Device.Box.CBoxInfo
@@ -165,14 +165,14 @@ Namespace Converter
                 current = currentList.Item(i)
 
                 Select Case current.EditFlag
-                    Case EEditFlag.NG
+                    Case EEditFlag.OnError
                         '何もしない
-                    Case EEditFlag.ADD, EEditFlag.UPDATE
+                    Case EEditFlag.Appended, EEditFlag.Modified
                         '追加、変更の場合、データを残す
                         wList.Add(current.Copy)
-                    Case EEditFlag.NONE
+                    Case EEditFlag.Registered
                         '変更なしの場合
-                        If otherCurrent.EditFlag = EEditFlag.NG Then
+                        If otherCurrent.EditFlag = EEditFlag.OnError Then
                             '登録前にポリシーがNGだった場合、変更無しとする
                             wList.Add(current.Copy)
                         End If
@@ -210,14 +210,14 @@ Namespace Converter
                 current = currentList.Item(i)
 
                 Select Case current.EditFlag
-                    Case EEditFlag.NG
+                    Case EEditFlag.OnError
                         '何もしない
-                    Case EEditFlag.ADD, EEditFlag.UPDATE
+                    Case EEditFlag.Appended, EEditFlag.Modified
                         '追加、変更の場合、データを残す
                         wList.Add(current.Copy)
-                    Case EEditFlag.NONE
+                    Case EEditFlag.Registered
                         '変更なしの場合
-                        If otherCurrent.EditFlag = EEditFlag.NG Then
+                        If otherCurrent.EditFlag = EEditFlag.OnError Then
                             '登録前にポリシーがNGだった場合、変更無しとする
                             wList.Add(current.Copy)
                         End If
@@ -256,14 +256,14 @@ Namespace Converter
                 ' current DELETED with saved NONE is deleted, while current DELETED with saved ADD
                 ' is skipped.
                 Select Case current.EditFlag
-                    Case EEditFlag.DELETED, EEditFlag.NG
+                    Case EEditFlag.DELETED, EEditFlag.OnError
                     Case Else
                         Continue For
                 End Select
 
                 ' An entry is deleted only when its DeviceDataB02 counterpart is NONE. Any other
                 ' saved flag leaves it out.
-                If otherCurrent.EditFlag = EEditFlag.NONE Then
+                If otherCurrent.EditFlag = EEditFlag.Registered Then
                     tAbbrCollection.Add(current.Copy)
                 End If
             Next
@@ -296,12 +296,12 @@ Namespace Converter
                 current = currentList.Item(i)
 
                 Select Case current.EditFlag
-                    Case EEditFlag.DELETED, EEditFlag.NG
+                    Case EEditFlag.DELETED, EEditFlag.OnError
                     Case Else
                         Continue For
                 End Select
 
-                If otherCurrent.EditFlag = EEditFlag.NONE Then
+                If otherCurrent.EditFlag = EEditFlag.Registered Then
                     tAbbrCollection.Add(current.Copy)
                 End If
             Next
@@ -332,12 +332,12 @@ Namespace Converter
                 current = currentList.Item(i)
 
                 Select Case current.EditFlag
-                    Case EEditFlag.DELETED, EEditFlag.NG
+                    Case EEditFlag.DELETED, EEditFlag.OnError
                     Case Else
                         Continue For
                 End Select
 
-                If otherCurrent.EditFlag = EEditFlag.NONE Then
+                If otherCurrent.EditFlag = EEditFlag.Registered Then
                     tAbbrCollection.Add(current.Copy)
                 End If
             Next
@@ -355,7 +355,7 @@ Namespace Converter
             tAbbrCollection = New DataObject.Device.Address.CAbbrCollection
 
             For i As Integer = 0 To _AbbrCollection.Count - 1
-                If _AbbrCollection.Item(i).EditFlag = EEditFlag.NONE Then
+                If _AbbrCollection.Item(i).EditFlag = EEditFlag.Registered Then
                     tAbbrCollection.Add(_AbbrCollection.Item(i).Copy)
                 End If
             Next
@@ -370,7 +370,7 @@ Namespace Converter
             tAbbrCollection = New DataObject.Device.Address.CGroupAbbrCollection
 
             For i As Integer = 0 To _GroupAbbrCollection.Count - 1
-                If _GroupAbbrCollection.Item(i).EditFlag = EEditFlag.NONE Then
+                If _GroupAbbrCollection.Item(i).EditFlag = EEditFlag.Registered Then
                     tAbbrCollection.Add(_GroupAbbrCollection.Item(i).Copy)
                 End If
             Next
@@ -385,7 +385,7 @@ Namespace Converter
             tAbbrCollection = New DataObject.Device.Address.CProgramKeyCollection
 
             For i As Integer = 0 To _ProgramKeyCollection.Count - 1
-                If _ProgramKeyCollection.Item(i).EditFlag = EEditFlag.NONE Then
+                If _ProgramKeyCollection.Item(i).EditFlag = EEditFlag.Registered Then
                     tAbbrCollection.Add(_ProgramKeyCollection.Item(i).Copy)
                 End If
             Next

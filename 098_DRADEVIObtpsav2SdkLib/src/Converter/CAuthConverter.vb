@@ -33,7 +33,7 @@ Namespace Converter
             dest = CFromSdkConverter.CopyToDataObject(source, dest)
 
             ' Set after the copy so the flag is USE whatever the copy wrote into it.
-            dest.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.USE
+            dest.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
 
             '  Define Initial value With Wrong data From MFP
             dest.AuthMode.ServerSetting.ActiveDirectoryDomain = source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.ActiveDirectoryDomainInfo(CInt(source.AuthMode.ServerSetting.DefaultActiveDirectoryDomain)).ActiveDirectoryDomain
@@ -67,7 +67,7 @@ Namespace Converter
                 ' A new CUserInfo per item, so entries never share one object.
                 userSetting = New DataObject.Device.UserAuth.CUserInfo()
 
-                userSetting.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.USE
+                userSetting.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
 
                 ' The copy result replaces AuthUserSetting, so the fresh object's own setting is
                 ' only the copy target.
@@ -116,7 +116,7 @@ Namespace Converter
                 ' form of the SDK values.
                 userInfo.AuthCounter.AuthNo = sdkUserCounterInf.AuthNo.ToString()
                 userInfo.AuthCounter.UserType = sdkUserCounterInf.UserType.ToString()
-                dest.Item(i) = userInfo
+                dest.Item(dest.IndexOf(userInfo)) = userInfo
 
             Next
 
@@ -153,7 +153,7 @@ Namespace Converter
                 trackInfo.TrackCounter.TrackID = sdkTrackCounterInfo.TrackID.ToString
                 trackInfo.TrackCounter.TrackType = sdkTrackCounterInfo.TrackType.ToString
 
-                dest.Item(i) = trackInfo
+                dest.Item(dest.IndexOf(trackInfo)) = trackInfo
 
             Next
 
@@ -186,7 +186,7 @@ Namespace Converter
 
                 trackSetting = New DataObject.Device.UserAuth.CTrackInfo()
 
-                trackSetting.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.USE
+                trackSetting.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
                 trackSetting.TrackSetting = CFromSdkConverter.CopyToDataObject(sdkTrackSetting, trackSetting.TrackSetting)
                 dest.Add(trackSetting)
 

@@ -18,8 +18,8 @@ Namespace Converter
             Dim oneUser As DataObj.Device.UserAuth.CUserInfo
             For i As Integer = 0 To userList.Count - 1
                 oneUser = userList.Item(i)
-                If oneUser.EditFlag = DataObj.Device.Common.CEnumDefine.EEditFlag.Create OrElse _
-                    oneUser.EditFlag = DataObj.Device.Common.CEnumDefine.EEditFlag.EMPTY Then
+                If oneUser.EditFlag = DataObj.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                    oneUser.EditFlag = DataObj.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                     If oneUser.AuthUserSetting.AuthNo = Nothing OrElse oneUser.AuthUserSetting.AuthNo.Equals("") Then
                         oneUser.AuthUserSetting.AuthNo = "0"
                     End If
@@ -39,7 +39,7 @@ Namespace Converter
             Dim oneUser As DataObj.Device.UserAuth.CUserInfo
             For i As Integer = 0 To userList.Count - 1
                 oneUser = userList.Item(i)
-                If oneUser.EditFlag = DataObj.Device.Common.CEnumDefine.EEditFlag.Create Then
+                If oneUser.EditFlag = DataObj.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     If oneUser.AuthUserSetting.AuthNo = Nothing OrElse oneUser.AuthUserSetting.AuthNo.Equals("") Then
                         oneUser.AuthUserSetting.AuthNo = "0"
                     End If
@@ -122,8 +122,8 @@ Namespace Converter
             Dim oneTrack As DataObj.Device.UserAuth.CTrackInfo
             For i As Integer = 0 To trackList.Count - 1
                 oneTrack = trackList.Item(i)
-                If oneTrack.EditFlag = DataObj.Device.Common.CEnumDefine.EEditFlag.Create OrElse _
-                    oneTrack.EditFlag = DataObj.Device.Common.CEnumDefine.EEditFlag.EMPTY Then
+                If oneTrack.EditFlag = DataObj.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                    oneTrack.EditFlag = DataObj.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                     If oneTrack.TrackSetting.TrackID = Nothing OrElse oneTrack.TrackSetting.TrackID.Equals("") Then
                         oneTrack.TrackSetting.TrackID = "0"
                     End If
@@ -142,7 +142,7 @@ Namespace Converter
             Dim oneUser As DataObj.Device.UserAuth.CUserInfo
             For i As Integer = 0 To userList.Count - 1
                 oneUser = userList.Item(i)
-                If oneUser.EditFlag = DataObj.Device.Common.CEnumDefine.EEditFlag.Delete AndAlso _
+                If oneUser.EditFlag = DataObj.Device.Common.CEnumDefine.EEditFlag.Deleted AndAlso _
                     oneUser.AuthUserSetting.AuthNo IsNot Nothing AndAlso _
                     (Not oneUser.AuthUserSetting.AuthNo.Equals("")) AndAlso _
                     (Not oneUser.AuthUserSetting.AuthNo.Equals("0")) Then
@@ -164,7 +164,7 @@ Namespace Converter
             Dim oneUser As DataObj.Device.UserAuth.CUserInfo
             For i As Integer = 0 To userList.Count - 1
                 oneUser = userList.Item(i)
-                If oneUser.EditFlag = DataObj.Device.Common.CEnumDefine.EEditFlag.Delete AndAlso _
+                If oneUser.EditFlag = DataObj.Device.Common.CEnumDefine.EEditFlag.Deleted AndAlso _
                       oneUser.AuthUserSetting.AuthNo IsNot Nothing AndAlso _
                       (Not oneUser.AuthUserSetting.AuthNo.Equals("")) AndAlso _
                       (Not oneUser.AuthUserSetting.AuthNo.Equals("0")) Then
@@ -188,7 +188,7 @@ Namespace Converter
             Dim oneTrack As DataObj.Device.UserAuth.CTrackInfo
             For i As Integer = 0 To trackList.Count - 1
                 oneTrack = trackList.Item(i)
-                If oneTrack.EditFlag = DataObj.Device.Common.CEnumDefine.EEditFlag.Delete AndAlso _
+                If oneTrack.EditFlag = DataObj.Device.Common.CEnumDefine.EEditFlag.Deleted AndAlso _
                      oneTrack.TrackSetting.TrackID IsNot Nothing AndAlso _
                      (Not oneTrack.TrackSetting.TrackID.Equals("")) AndAlso _
                      (Not oneTrack.TrackSetting.TrackID.Equals("0")) Then
@@ -213,8 +213,8 @@ Namespace Converter
             Dim addBoxInfo As DataObj.Device.Box.CBoxInfo
             For i As Integer = 0 To appendUserList.Count - 1
                 oneUser = appendUserList.Item(i)
-                If oneUser.EditFlag = DataObj.Device.Common.CEnumDefine.EEditFlag.Create OrElse _
-                    oneUser.EditFlag = DataObj.Device.Common.CEnumDefine.EEditFlag.EMPTY Then
+                If oneUser.EditFlag = DataObj.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                    oneUser.EditFlag = DataObj.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                     addBoxInfo = New DataObj.Device.Box.CBoxInfo
                     ' The ID is taken by the user's position, so a user skipped by the flag check
                     ' still uses up its ID. For example, if user 1 is skipped, user 2 gets the

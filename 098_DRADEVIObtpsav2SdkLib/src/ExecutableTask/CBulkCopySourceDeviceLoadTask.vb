@@ -109,8 +109,8 @@ Namespace ExecutableTask
                 End If
 
                 If m_DeviceManagementInfo.LoadConfigList.ItemByFunction(CEnumDefine.EFunction.AUTH).DoLoad Then
-                    If m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.EAuthMode_UNDEFINED OrElse _
-                        m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.EAuthMode_None Then
+                    If m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.ErrorMode OrElse _
+                        m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.None Then
                         m_ExecuteResult = False
                         m_DeviceManagementInfo.FaultStatus = DeviceManagement.CDeviceManagementInfo.EFaultStatus.EFaultStatus_NO_AUTHINF
                         Exit Sub
@@ -272,7 +272,7 @@ Namespace ExecutableTask
                     If Not GetAuthData() Then
                         Return False
                     End If
-                    If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.EAuthMode_None Then
+                    If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.None Then
                         LastError = ESDKLIBERROR.CONFLICT_AUTHDATA
                         Return False
                     End If
@@ -339,7 +339,7 @@ Namespace ExecutableTask
         End Function
 
         ''' <summary>読み込んだ装置情報</summary>
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IExecutableTask.Device
             Get
                 Return m_ResultDevice
             End Get
@@ -348,14 +348,14 @@ Namespace ExecutableTask
             End Set
         End Property
 
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IExecutableTask.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get
         End Property
 
 
-        Public Property Parent() As Form
+        Public Property Parent() As Form Implements IExecutableTask.Parent
             Get
                 Return m_Parent
             End Get

@@ -253,7 +253,7 @@ Namespace ExecutableTask
             destinationDevice.DeviceData.Authentication.UserCollection.Clear()
             For i = 0 To (sourceDevice.DeviceDataB02.Authentication.UserCollection.Count - 1)
                 user = sourceDevice.DeviceDataB02.Authentication.UserCollection.Item(i).Copy
-                user.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.EDIT
+                user.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
                 user.AuthUserSetting.AuthNo = ""
                 destinationDevice.DeviceData.Authentication.UserCollection.Add(user)
             Next
@@ -262,7 +262,7 @@ Namespace ExecutableTask
             destinationDevice.DeviceData.Authentication.TrackCollection.Clear()
             For j = 0 To (sourceDevice.DeviceDataB02.Authentication.TrackCollection.Count - 1)
                 track = sourceDevice.DeviceDataB02.Authentication.TrackCollection.Item(j).Copy
-                track.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.EDIT
+                track.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
                 track.TrackSetting.TrackID = ""
                 destinationDevice.DeviceData.Authentication.TrackCollection.Add(track)
 
@@ -309,7 +309,7 @@ Namespace ExecutableTask
                     ElseIf (abbr.WhatIsMySendMode = DataObject.Device.Common.CEnumDefine.SendModeType.EMAIL) Then
                         mailAbbrNoList.Add(abbr.AbbrNo)
                     Else
-                        abbr.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.EDIT
+                        abbr.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
                         destinationDevice.DeviceData.Address.AbbrCollection.Add(abbr)
                     End If
                 End If
@@ -344,7 +344,7 @@ Namespace ExecutableTask
                             mailGroupAbbrNoList.Add(groupAbbr.GroupAbbrNo)
                             Continue For
                         End If
-                        groupAbbr.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.EDIT
+                        groupAbbr.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
                         destinationDevice.DeviceData.Address.GroupAbbrCollection.Add(groupAbbr)
                     End If
                 End If
@@ -375,10 +375,10 @@ Namespace ExecutableTask
 
 
                         ' Program keys that send to a dropped abbr or a dropped group are skipped.
-                        If (programKey.WhatIsMySendMode = DataObject.Device.Common.CEnumDefine.SendModeType.ALLABBR AndAlso mailAbbrNoList.Contains(programKey.SendConfiguration.AddressInfo.AbbrNo)) Then
+                        If (programKey.WhatIsMySendMode = DataObject.Device.Common.CEnumDefine.SendModeType.Abbr AndAlso mailAbbrNoList.Contains(programKey.SendConfiguration.AddressInfo.AbbrNo)) Then
                             isItemFlag = False
                         End If
-                        If (programKey.WhatIsMySendMode = DataObject.Device.Common.CEnumDefine.SendModeType.ALLGROUPABBR AndAlso mailGroupAbbrNoList.Contains(programKey.SendConfiguration.AddressInfo.GroupAbbrNo)) Then
+                        If (programKey.WhatIsMySendMode = DataObject.Device.Common.CEnumDefine.SendModeType.GroupAbbr AndAlso mailGroupAbbrNoList.Contains(programKey.SendConfiguration.AddressInfo.GroupAbbrNo)) Then
                             isItemFlag = False
                         End If
 
@@ -397,7 +397,7 @@ Namespace ExecutableTask
 
                 If (isItemFlag = True) Then
 
-                    programKey.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.EDIT
+                    programKey.EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
                     ' isCopySendSetting is True when the two MFPs differ in SysObjectId, support
                     ' functions or HDD installation. In that case the copied keys get
                     ' communication and scan settings disabled, stored as the string "False".

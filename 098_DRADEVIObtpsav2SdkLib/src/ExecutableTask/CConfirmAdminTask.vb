@@ -218,7 +218,7 @@ Namespace ExecutableTask
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IExecutableTask.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get
@@ -364,18 +364,18 @@ Namespace ExecutableTask
             End Set
         End Property
 
-        Private m_ErrorCode As EErrorCode
+        Private m_ErrorCode As IExecutableTask.EErrorCode
         ''' <summary>
         ''' エラーコード
         ''' </summary>
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property ErrorCode() As EErrorCode Implements IExecutableTask.ErrorCode
+        Public Property ErrorCode() As IExecutableTask.EErrorCode Implements IExecutableTask.ErrorCode
             Get
                 Return m_ErrorCode
             End Get
-            Set(ByVal Value As EErrorCode)
+            Set(ByVal Value As IExecutableTask.EErrorCode)
                 m_ErrorCode = Value
             End Set
         End Property
