@@ -19,6 +19,11 @@ Public Class CAuthentication
     End Property
 #End Region
 
+#Region " 認証設定情報(VLAN) "
+    ''' <summary>The authentication setting on the device's second (VLAN) network.</summary>
+    Public Property AuthSettingVLAN() As New UserAuth.CAuthSetting
+#End Region
+
 #Region " デバイスユーザー情報コレクション "
     ' プロパティ の宣言
     Private myUserCollection As New UserAuth.CUserInfoCollection
@@ -86,6 +91,7 @@ Public Class CAuthentication
         With objCopy
             ' Copy reads through the properties, so a part set to Nothing makes this throw.
             .AuthSetting = Me.AuthSetting.Copy()
+            .AuthSettingVLAN = Me.AuthSettingVLAN.Copy()
             .UserCollection = Me.UserCollection.Copy()
             .TrackCollection = Me.TrackCollection.Copy()
             .AuthCapability = Me.AuthCapability.Copy()

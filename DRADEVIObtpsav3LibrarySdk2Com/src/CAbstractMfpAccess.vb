@@ -28,6 +28,29 @@ Public MustInherit Class CAbstractMfpAccess
     Public Property Result As Boolean
     ''' <summary>Request timeout in milliseconds.</summary>
     Public Property TimeOut As Integer = 60000
+    ''' <summary>The device's system OID, as the device list holds it.</summary>
+    Public Property SysOID As String = ""
+    ''' <summary>The program's settings for the bulk functions.</summary>
+    Public Property AppOption As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption.CAppOption
+    ''' <summary>True stops a write when the device's audit log is nearly full.</summary>
+    Public Property AbortWithAuditLogNearFull As Boolean
+    ''' <summary>The audit log's state when it stopped the access ("NearFull", "Full"), else Nothing.</summary>
+    Public Property LogStatusString As String
+    ''' <summary>The outcome on the device's second (VLAN) network.</summary>
+    Public Property ResultVLAN As Boolean
+    ''' <summary>The device's server certificate, when the access went over SSL.</summary>
+    Public Property Certificate As System.Security.Cryptography.X509Certificates.X509Certificate
+    ''' <summary>True when the source device of a bulk copy is reached over its second (VLAN) network.</summary>
+    Public Shared Property VLANDeviceSource As Boolean
+    ''' <summary>True when a device's second (VLAN) network may be a bulk copy's destination.</summary>
+    Public Shared Property NW2AsDestinationSupported As Boolean
+
+    ''' <summary>How far the access has got (0 to 100), with the device's address.</summary>
+    Public Event OnProgressEvent(ByVal hostAddress As String, ByVal progressValue As Double)
+
+    Protected Sub RaiseProgress(ByVal progressValue As Double)
+        RaiseEvent OnProgressEvent(HostAddress, progressValue)
+    End Sub
 
     Protected m_LogFolder As String
     Protected m_Req As AppRequest.AppRequest

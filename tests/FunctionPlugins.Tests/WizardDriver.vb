@@ -68,6 +68,10 @@ Friend Class WizardDriver
             Case "FShowCertInfoDetail"
                 If Not m_Done.Add(dialog) Then Return
                 Click(dialog, Find(dialog, "OK_Button"))
+            Case "FSSLNone"
+                ' a device plug-in's load task asks before it talks to a device without SSL
+                If Not m_Done.Add(dialog) Then Return
+                Click(dialog, CType(dialog.AcceptButton, Button))
             Case "FInputPass"
                 If Not m_Done.Add(dialog) Then Return
                 Find(dialog, "txtPassword").Text = Password
@@ -86,7 +90,7 @@ Friend Class WizardDriver
                         Next
                         ' as with the mouse, so that the page enables its buttons
                         GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(list, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
-                        CType(pick, Button).PerformClick()
+                        If pick IsNot Nothing Then CType(pick, Button).PerformClick()
                     ElseIf pick IsNot Nothing Then
                         Click(dialog, pick)
                         Return

@@ -84,9 +84,9 @@ Namespace DataConvert
             Next
             v30Dest.Model = v23Data.Model
             ' The two EEditFlag enums are separate types, so the flag is mapped by name. Only
-            ' Write is carried over, and any other source value leaves the default flag in place.
-            If v23Data.EditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Write Then
-                v30Dest.EditFlag = v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Write
+            ' Modified (to be written) is carried over, and any other source value leaves the default flag in place.
+            If v23Data.EditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified Then
+                v30Dest.EditFlag = v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
             End If
             Return v30Dest
         End Function
@@ -123,8 +123,8 @@ Namespace DataConvert
             Next
             ' As in the V20.3 conversion, only a Write flag is carried over. Any other value
             ' leaves the default in place.
-            If v20Data.EditFlag = v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Write Then
-                v30Dest.EditFlag = v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Write
+            If v20Data.EditFlag = v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Modified Then
+                v30Dest.EditFlag = v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
             End If
             Return v30Dest
         End Function

@@ -124,5 +124,19 @@ Public Class CGuiUtility
         Return String.Concat(fileName)
     End Function
 
+    ''' <summary>
+    ''' Sets up a device list's columns (titled by their Column_ resources, else by name; the first
+    ''' column shows each row's text) and returns the control that sorts it.
+    ''' </summary>
+    Public Shared Function InitListView(ByVal listView As ListView, ByVal ParamArray columnNames As String()) As v2.Library.GUI.ListViewLibrary.CListViewControl
+        Dim control As New v2.Library.GUI.ListViewLibrary.CListViewControl
+        For Each name As String In columnNames
+            Dim title As String = CResourceUtility.GetResourceMessage("Column_" & name)
+            control.ListViewColumnDefineCollection.Add(New v2.Library.GUI.ListViewLibrary.CListViewColumnDefine(name, If(String.IsNullOrEmpty(title), name, title), 100))
+        Next
+        control.InitListView(listView)
+        Return control
+    End Function
+
 End Class
 End Namespace

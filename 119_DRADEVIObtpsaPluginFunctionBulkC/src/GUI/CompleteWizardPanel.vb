@@ -316,7 +316,7 @@ Partial Public Class CompleteWizardPanel
         Return True 'Nextを許可する
     End Function
 
-    Event OnChangeDeviceManagementInfo() Implements IWizardPanel.OnChangeDeviceManagementInfo
+    Event OnChangeDeviceManagementInfo As IWizardPanel.OnChangeDeviceManagementInfoEventHandler Implements IWizardPanel.OnChangeDeviceManagementInfo
 
     Private Sub lstDevice_DoubleClick(sender As Object, e As System.EventArgs) Handles lstDevice.DoubleClick
         ' Double-click opens the log of the selected row by the same path as the button.
@@ -327,16 +327,22 @@ Partial Public Class CompleteWizardPanel
 
 #Region " 非使用のイベントの処理 "
 
-    Event OnDeviceAccessEvent() Implements IWizardPanel.OnDeviceAccessEvent
+    Event OnDeviceAccessEvent As IWizardPanel.OnDeviceAccessEventEventHandler Implements IWizardPanel.OnDeviceAccessEvent
 
-    Event OnDeviceLockEvent() Implements IWizardPanel.OnDeviceLockEvent
+    Event OnDeviceLockEvent As IWizardPanel.OnDeviceLockEventEventHandler Implements IWizardPanel.OnDeviceLockEvent
 
 #End Region
 
 #Region " RefreshListView "
-    Public Sub RefreshListView()
+    Public Sub RefreshListView() Implements IWizardPanel.RefreshListView
     End Sub
 #End Region
+
+    ''' <summary>The device list's columns: the row's status, then the device's names, network and address.</summary>
+    Private Sub initDeviceListView()
+        m_ListViewControl = CGuiUtility.InitListView(lstDevice, "SelectStatus", "GroupName", "RegisterName", "TypeOfNetwork", "SysName", "HostAddress", "ModelName")
+        AddHandler lstDevice.ColumnClick, AddressOf listView_ColumnClick
+    End Sub
 
 End Class
 End Namespace

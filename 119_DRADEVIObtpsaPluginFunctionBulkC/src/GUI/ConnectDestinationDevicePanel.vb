@@ -903,7 +903,7 @@ E1:         If sampleMaxEntry <= intMaxEntry AndAlso intMaxEntry > 0 AndAlso sam
 
     End Sub
 
-    Public Sub AddColonMark()
+    Public Sub AddColonMark() Implements IWizardPanel.AddColonMark
 
         Dim list(0) As Control
         list(0) = Me.lblDeviceList_Acs
@@ -914,6 +914,11 @@ E1:         If sampleMaxEntry <= intMaxEntry AndAlso intMaxEntry > 0 AndAlso sam
 
 
     Public Delegate Sub updateLoadResultDelegate(ByVal device As CAbstractMfpAccess)
+
+    ''' <summary>The device list's columns: the row's status, then the device's names, network and address.</summary>
+    Private Sub initDeviceListView()
+        m_ListViewControl = CGuiUtility.InitListView(lstDevice, "SelectStatus", "GroupName", "RegisterName", "TypeOfNetwork", "SysName", "HostAddress", "ModelName")
+    End Sub
 
 End Class
 End Namespace

@@ -40,9 +40,9 @@ Public Class SelectDestinationDevicePanel
     Private m_WizardSetting As CWizardSetting
     Public Event OnButtonEnableChanged() Implements IWizardPanel.OnButtonEnableChanged
     Public Event OnBackEvent() Implements IWizardPanel.OnBackEvent
-    Public Event OnChangeDeviceManagementInfo(ByVal DeviceMangementInfo As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo, ByVal IpAddress As String, ByVal Password As String) Implements IWizardPanel.OnChangeDeviceManagementInfo
-    Public Event OnDeviceAccessEvent(ByVal Sender As IWizardPanel.EServiceType, ByVal DestinationDevice As CDevice, ByVal DeviceManagementInfo As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo, ByVal DeviceInfo As v3.DataObjectV30B.CDeviceInfo, ByVal DeviceData As v3.DataObjectV30B.Device.CDeviceData, ByVal LoadConfigList As v2.Plugin.InterfaceDefine.CLoadConfigList) Implements IWizardPanel.OnDeviceAccessEvent
-    Public Event OnDeviceLockEvent() Implements IWizardPanel.OnDeviceLockEvent
+    Public Event OnChangeDeviceManagementInfo As IWizardPanel.OnChangeDeviceManagementInfoEventHandler Implements IWizardPanel.OnChangeDeviceManagementInfo
+    Public Event OnDeviceAccessEvent As IWizardPanel.OnDeviceAccessEventEventHandler Implements IWizardPanel.OnDeviceAccessEvent
+    Public Event OnDeviceLockEvent As IWizardPanel.OnDeviceLockEventEventHandler Implements IWizardPanel.OnDeviceLockEvent
 
 #Region "フォームロード処理"
     ''' <summary>
@@ -73,7 +73,7 @@ Public Class SelectDestinationDevicePanel
     ''' <summary>
     ''' Called from outside the panel to append the colon mark to the caption labels.
     ''' </summary>
-    Public Sub AddColonMark()
+    Public Sub AddColonMark() Implements IWizardPanel.AddColonMark
         CFormUtility.AddColonMark(New Control() {lbllblSourceDevice, lbllblAuthSetting, lbllblAddressSetting, Me.lblDeviceList_Acs})
     End Sub
 
@@ -632,6 +632,11 @@ Public Class SelectDestinationDevicePanel
         ' NOP -- don't need to implement
     End Sub
 
+
+    ''' <summary>The device list's columns: the row's status, then the device's names, network and address.</summary>
+    Private Sub initDeviceListView()
+        m_ListViewControl = CGuiUtility.InitListView(lstDevice, "SelectStatus", "GroupName", "RegisterName", "TypeOfNetwork", "SysName", "HostAddress", "ModelName")
+    End Sub
 
 End Class
 End Namespace

@@ -647,6 +647,12 @@ Namespace GUI
         Public Event OnDeviceLockEvent As IWizardPanel.OnDeviceLockEventEventHandler Implements IWizardPanel.OnDeviceLockEvent
 #End Region
 
+        ''' <summary>The device list's columns: the row's status, then the device's names, network and address.</summary>
+        Private Sub initListView()
+            m_ListViewControl = CGuiUtility.InitListView(lstDevice, "SelectStatus", "GroupName", "RegisterName", "TypeOfNetwork", "SysName", "HostAddress", "ModelName")
+            AddHandler lstDevice.ColumnClick, AddressOf listView_ColumnClick
+        End Sub
+
     End Class
 
 

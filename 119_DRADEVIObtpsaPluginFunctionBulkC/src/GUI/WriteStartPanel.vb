@@ -114,7 +114,7 @@ Namespace GUI
 
         End Sub
 
-        Public Sub AddColonMark()
+        Public Sub AddColonMark() Implements IWizardPanel.AddColonMark
             Dim buf(2) As Windows.Forms.Control
             buf(0) = Me.lbllblSourceDevice
             buf(1) = Me.lblCopyFunctionList
@@ -694,7 +694,7 @@ Namespace GUI
 
 #End Region
 
-        Public Sub RefreshListView()
+        Public Sub RefreshListView() Implements IWizardPanel.RefreshListView
 
         End Sub
         Public Delegate Function MfpAccessAsyncDelegate(ByVal _DeviceInfo As CDeviceManagementInfo _
@@ -703,6 +703,12 @@ Namespace GUI
         Public Delegate Sub updateLoadProgressDelegate(ByVal hostAddress As String, ByVal progressValue As Double)
 
         Public Delegate Sub updateLoadResultDelegate(ByVal device As CAbstractMfpAccess)
+
+        ''' <summary>The device list's columns: the row's status, then the device's names, network and address.</summary>
+        Private Sub initDeviceListView()
+            m_ListViewControl = CGuiUtility.InitListView(lstDevice, "SelectStatus", "GroupName", "RegisterName", "TypeOfNetwork", "SysName", "HostAddress", "ModelName")
+            AddHandler lstDevice.ColumnClick, AddressOf listView_ColumnClick
+        End Sub
 
     End Class
 

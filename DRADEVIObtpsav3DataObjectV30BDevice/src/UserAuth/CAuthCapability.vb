@@ -15,12 +15,16 @@ Public Class CAuthCapability
         End Set
     End Property
 
+    ''' <summary>The capacity on the device's second (VLAN) network, as text like MaxEntry.</summary>
+    Public Property MaxEntryVLAN() As String = "0"
+
     Public Function Copy() As CAuthCapability
         Dim [myClass] As CAuthCapability
 
         [myClass] = New CAuthCapability
         With [myClass]
             .MaxEntry = Me.MaxEntry
+            .MaxEntryVLAN = Me.MaxEntryVLAN
         End With
         Copy = [myClass]
 

@@ -18,6 +18,13 @@ Public Class CAuthSetting
         TrackPasswordOnly
         MiddleServer
         ErrorMode
+        NoUseAuth = None
+        UNKNOWN = ErrorMode
+        ICCard
+        K1
+        K2
+        C1
+        C2
     End Enum
     ''' <summary>
     ''' One value per AuthType and TrackType pair accepted by AuthenticateMode. Any other pair gives
@@ -35,11 +42,13 @@ Public Class CAuthSetting
         TrackPasswordOnly
         MiddleServer 'No Display Button
         ErrorMode
+        USER_AND_TRACK
     End Enum
     Public Enum ETrackModeSimple As Integer
         None
         Account
         Password
+        NO_TRACK_AUTH = None
     End Enum
 #End Region
 

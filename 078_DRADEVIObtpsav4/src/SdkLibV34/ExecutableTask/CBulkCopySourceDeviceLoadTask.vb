@@ -75,7 +75,7 @@ Namespace SdkLibV34.ExecutableTask
                 '本体情報の読込
                 '中間データより読込む
                 m_targetDevice = DRADEVIO.bt.psa.v4.SdkLibV34.ComSequence.CLocalFileConctol.LoadLocalFile(m_DataFolder, m_DeviceManagementInfo, m_CryptoKey)
-                m_targetDevice.SysObjectId = m_DeviceManagementInfo.SysObjectId
+                If m_targetDevice IsNot Nothing Then m_targetDevice.SysObjectId = m_DeviceManagementInfo.SysObjectId
 
                 If (m_DeviceManagementInfo.IsLocalFileManagement) Then
                     '中間ファイルは毎回作成しているため

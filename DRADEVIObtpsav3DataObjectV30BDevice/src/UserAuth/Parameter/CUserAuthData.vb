@@ -228,6 +228,9 @@ Namespace UserAuth.Parameter
         ''' <summary>シャローコピー</summary>
         ''' <returns>コピー分</returns>
         ''' <remarks></remarks>
+        ''' <summary>Whether the data is to be written (reset with its user's flag).</summary>
+        Public Property EditFlag() As Common.CEnumDefine.EEditFlag = Common.CEnumDefine.EEditFlag.None
+
         Public Function Copy() As CUserAuthData
 
             ' Only the five serialized properties are carried over. The XmlIgnore card and
@@ -239,6 +242,7 @@ Namespace UserAuth.Parameter
                 .AuthDataSize = Me.AuthDataSize
                 .AuthData = Me.AuthData
                 .CardType = Me.CardType
+                .EditFlag = Me.EditFlag
             End With
 
             Return objInfo
