@@ -34,6 +34,8 @@ Public Module MainModule
         Public Shared ReadOnly DataFolder As String = UserFolder + "\Systemdata\Data"
         Public Shared ReadOnly LogFolder As String = UserFolder + "\Data\Log"
         Public Shared ReadOnly AppOptionFile As String = UserFolder + "\Systemdata\AppOption.xml"
+        ''' <summary>The function plugins' list layouts (columns and widths); read only, defaults when missing.</summary>
+        Public Shared ReadOnly GuiSettingFile As String = UserFolder + "\Systemdata\GuiData\AppGuiSetting.xml"
         Public Shared ReadOnly PluginFolder As String = Application.StartupPath + "\plugins\PSDA\runtime"
         Public Shared ReadOnly HelpFolder As String = PluginFolder + "\Help"
     End Class
@@ -47,7 +49,7 @@ Public Module MainModule
         Dim appContext As New Bean("AppContext")
         appContext.SetValue("AppSystemFolder", MyApp.SystemFolder)
         appContext.SetValue("CoreDocumentFolder", MyApp.DataFolder)
-        Dim mainForm As New GUI.FDeviceManager(appContext, CDevicePluginLoader.LoadDevicePlugins(MyApp.PluginFolder))
+        Dim mainForm As New GUI.FDeviceManager(appContext, CDevicePluginLoader.LoadDevicePlugins(MyApp.PluginFolder), CDevicePluginLoader.LoadFunctionPlugins(MyApp.PluginFolder))
 
         Dim watcher As New CTimeOutWatcher(MyApp.TimeOutSeconds, AddressOf mainForm.Close)
         Application.AddMessageFilter(watcher)

@@ -21,6 +21,10 @@ Namespace GUI
         Private m_Plugins As List(Of AbstractDevicePlugin)
         ''' <summary>The external applications found in the runtime folder.</summary>
         Private m_Launchers As List(Of IExternalAppLauncher)
+        ''' <summary>The entry classes of the function plugins (CDevicePluginLoader.LoadFunctionPlugins).</summary>
+        Private m_FunctionPlugins As List(Of Type)
+        ''' <summary>The job of the function plugin that runs; the locks it asks for carry this ID.</summary>
+        Private m_FunctionJobID As String
         Private WithEvents m_ExternalAppMenu As New ToolStripMenuItem("E&xternal applications")
         Private WithEvents m_DeviceListView As New ListView With {.Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True, .MultiSelect = False, .HideSelection = False}
         ''' <summary>
@@ -30,8 +34,9 @@ Namespace GUI
 #End Region '変数
 
 #Region "Public Method"
-        Public Sub New(ByVal _AppContext As Bean, ByVal plugins As List(Of AbstractDevicePlugin))
+        Public Sub New(ByVal _AppContext As Bean, ByVal plugins As List(Of AbstractDevicePlugin), Optional ByVal functionPlugins As List(Of Type) = Nothing)
             m_Plugins = plugins
+            m_FunctionPlugins = If(functionPlugins, New List(Of Type))
             m_DeviceListManager = New CDeviceListManager(_AppContext, New List(Of CPluginManifest))
             m_DeviceLockManager = New CDeviceLockManager(_AppContext)
 
@@ -48,6 +53,13 @@ Namespace GUI
             m_Launchers = CDevicePluginLoader.LoadExternalAppLaunchers(MyApp.PluginFolder)
             m_ExternalAppMenu.DropDownItems.Add("(none)").Enabled = False
             menu.Items.Add(m_ExternalAppMenu)
+            Dim functionMenu As New ToolStripMenuItem("&Functions")
+            For Each entry As Type In m_FunctionPlugins
+                Dim target As Type = entry
+                functionMenu.DropDownItems.Add(entry.Namespace.Substring(CDevicePluginLoader.FUNCTION_PLUGIN_NAMESPACE.Length).Split("."c)(0) + "...", Nothing, Sub() RunFunction(target, m_DeviceListManager.DeviceList))
+            Next
+            If functionMenu.DropDownItems.Count = 0 Then functionMenu.DropDownItems.Add("(none)").Enabled = False
+            menu.Items.Add(functionMenu)
             Controls.Add(m_DeviceListView)
             Controls.Add(menu)
             MainMenuStrip = menu
@@ -73,7 +85,7 @@ Namespace GUI
         ''' confirm the administrator, show the plugin's form, unlock). False when it did not open.
         ''' </summary>
         Public Function OpenDevice(ByVal device As Bean, ByVal password As String) As Boolean
-            Dim plugin As AbstractDevicePlugin = m_Plugins.Find(Function(p) p.GetType().FullName = device.GetValueAsString("PluginName"))
+            Dim plugin As AbstractDevicePlugin = findPlugin(device)
             If plugin Is Nothing Then
                 MessageBox.Show("No plugin for the model of this device is installed.", Text)
                 Return False
@@ -89,13 +101,7 @@ Namespace GUI
             m_OpenDevice = device
             AddHandler plugin.OnChangeDeviceManagement, AddressOf plugin_ChangeDeviceManagement
             Try
-                plugin.DataFolderPath = MyApp.DataFolder + "\"
-                plugin.LogFolderPath = MyApp.LogFolder
-                plugin.HelpFolderPath = MyApp.HelpFolder
-                plugin.CryptoKey = MyApp.CryptoKey
-                plugin.MessageBoxTitle = MyApp.Title
-                plugin.AppOptionInfo = CAppOption.CreateInstance(MyApp.AppOptionFile)
-                plugin.TargetDeviceManagementInfo = CConverter.BeanToDeviceManagement(device, m_DeviceListManager.DeviceList.IndexOf(device), plugin)
+                preparePlugin(plugin, CConverter.BeanToDeviceManagement(device, m_DeviceListManager.DeviceList.IndexOf(device), plugin))
                 If Not plugin.ConfirmAdmin(password, Me) Then
                     MessageBox.Show("The administrator could not be confirmed.", Text)
                     Return False
@@ -115,6 +121,53 @@ Namespace GUI
                 m_OpenDevice = Nothing
                 m_DeviceLockManager.UnlockDevice(lockObject)
             End Try
+        End Function
+
+        ''' <summary>
+        ''' Runs a function plugin (its CWizardControl) over the devices, each as its device plugin
+        ''' describes it, with the GUI settings and options of the program, and answers the
+        ''' wizard's events. A device that another job holds is left out with FaultStatus
+        ''' DeviceLock, and the user is told; those devices are returned. Locks that the wizard
+        ''' leaves are released at the end.
+        ''' </summary>
+        Public Function RunFunction(ByVal entry As Type, ByVal devices As List(Of Bean)) As CDeviceManagementInfoCollection
+            m_FunctionJobID = CJobUtility.GetJobID()
+            Dim handedOver As New CDeviceManagementInfoCollection
+            Dim skipped As New CDeviceManagementInfoCollection
+            For Each device As Bean In devices
+                Dim plugin As AbstractDevicePlugin = findPlugin(device)
+                If plugin Is Nothing Then Continue For
+                Dim info As CDeviceManagementInfo = CConverter.BeanToDeviceManagement(device, m_DeviceListManager.DeviceList.IndexOf(device), plugin)
+                ' The list keeps no MAC address; the function plugins tell the devices apart by it.
+                info.MacAddress = device.GetValueAsString("Key")
+                ' Nor does it keep load choices or last accesses: no function is marked to load from
+                ' earlier data; a function plugin reads what it needs from the device.
+                For Each config As CLoadConfig In info.LoadConfigList
+                    config.DoLoad = False
+                Next
+                If m_DeviceLockManager.CanEdit(m_FunctionJobID, device.GetValueAsString("Key")) Then
+                    handedOver.Add(info)
+                Else
+                    info.FaultStatus = CDeviceManagementInfo.EFaultStatus.DeviceLock
+                    skipped.Add(info)
+                End If
+            Next
+            If skipped.Count > 0 Then
+                MessageBox.Show(Me, "In use by another job, left out: " + String.Join(", ", skipped.Cast(Of CDeviceManagementInfo)().Select(Function(info) info.RegisterName)), Text)
+            End If
+
+            Dim wizard As Object = Activator.CreateInstance(entry, New Object() {handedOver, MyApp.GuiSettingFile, Me, CAppOption.CreateInstance(MyApp.AppOptionFile)})
+            joinEvent(wizard, "OnGetPlugin", "function_GetPlugin")
+            joinEvent(wizard, "OnDeviceLockEvent", "function_DeviceLock")
+            joinEvent(wizard, "OnReleaseDeivceLockEvent", "function_ReleaseDeviceLock")
+            joinEvent(wizard, "OnDeviceAccessEvent", "function_DeviceAccess")
+            joinEvent(wizard, "OnChangeDeviceManagementEvent", "function_ChangeDeviceManagement")
+            Try
+                wizard.Execute()
+            Finally
+                function_ReleaseDeviceLock(handedOver)
+            End Try
+            Return skipped
         End Function
 
         ''' <summary>
@@ -142,6 +195,83 @@ Namespace GUI
         Private Sub saveDeviceList()
             If Not m_DeviceListManager.Save() Then MessageBox.Show("The device list could not be saved.", Text)
             refreshDeviceList()
+        End Sub
+
+        Private Function findPlugin(ByVal device As Bean) As AbstractDevicePlugin
+            Return m_Plugins.Find(Function(p) p.GetType().FullName = device.GetValueAsString("PluginName"))
+        End Function
+
+        ''' <summary>
+        ''' Gives the plugin the program's folders, key, title and options, and the device.
+        ''' </summary>
+        Private Sub preparePlugin(ByVal plugin As AbstractDevicePlugin, ByVal info As CDeviceManagementInfo)
+            plugin.DataFolderPath = MyApp.DataFolder + "\"
+            plugin.LogFolderPath = MyApp.LogFolder
+            plugin.HelpFolderPath = MyApp.HelpFolder
+            plugin.CryptoKey = MyApp.CryptoKey
+            plugin.MessageBoxTitle = MyApp.Title
+            plugin.AppOptionInfo = CAppOption.CreateInstance(MyApp.AppOptionFile)
+            plugin.TargetDeviceManagementInfo = info
+        End Sub
+
+        ''' <summary>
+        ''' Joins a function plugin's event (its own delegate type) to a handler of this window.
+        ''' </summary>
+        Private Sub joinEvent(ByVal wizard As Object, ByVal eventName As String, ByVal handlerName As String)
+            Dim wizardEvent As Reflection.EventInfo = wizard.GetType().GetEvent(eventName)
+            Dim handler As Reflection.MethodInfo = GetType(FDeviceManager).GetMethod(handlerName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            wizardEvent.AddEventHandler(wizard, [Delegate].CreateDelegate(wizardEvent.EventHandlerType, Me, handler))
+        End Sub
+
+        ''' <summary>
+        ''' The list's device of a device handed to a function plugin (KeyIndex is its index).
+        ''' </summary>
+        Private Function functionDevice(ByVal info As CDeviceManagementInfo) As Bean
+            Return m_DeviceListManager.DeviceList(info.KeyIndex)
+        End Function
+
+        Private Function functionLock(ByVal info As CDeviceManagementInfo) As Bean
+            Dim lockObject As Bean = m_DeviceLockManager.GetLockObject()
+            lockObject.SetValue("Key", functionDevice(info).GetValueAsString("Key"))
+            lockObject.SetValue("JobID", m_FunctionJobID)
+            Return lockObject
+        End Function
+
+        Private Sub function_GetPlugin(ByVal info As CDeviceManagementInfo, ByRef plugin As AbstractDevicePlugin)
+            plugin = findPlugin(functionDevice(info))
+            If plugin IsNot Nothing Then preparePlugin(plugin, info)
+        End Sub
+
+        ''' <summary>
+        ''' The wizards lock and release on their worker threads.
+        ''' </summary>
+        Private Sub function_DeviceLock(ByVal info As CDeviceManagementInfo, ByVal releaseLock As Boolean)
+            SyncLock m_DeviceLockManager
+                If releaseLock Then
+                    m_DeviceLockManager.UnlockDevice(functionLock(info))
+                Else
+                    m_DeviceLockManager.LockDevice(functionLock(info))
+                End If
+            End SyncLock
+        End Sub
+
+        Private Sub function_ReleaseDeviceLock(ByVal infoList As CDeviceManagementInfoCollection)
+            For Each info As CDeviceManagementInfo In infoList
+                function_DeviceLock(info, True)
+            Next
+        End Sub
+
+        Private Sub function_DeviceAccess(ByVal info As CDeviceManagementInfo, ByVal isEnd As Boolean, ByVal nStatus As Integer, ByVal sMsg As String, ByVal sMsg2 As String)
+            Global.DRADEVIO.bt.psda.Core.Library.Logger.CLogger.WriteLog(String.Format("{0} {1}: {2} {3} {4}", info.RegisterName, If(isEnd, "end", "start"), nStatus, sMsg, sMsg2))
+        End Sub
+
+        Private Sub function_ChangeDeviceManagement(ByVal info As CDeviceManagementInfo)
+            If InvokeRequired Then
+                Invoke(New Action(Of CDeviceManagementInfo)(AddressOf function_ChangeDeviceManagement), info)
+                Return
+            End If
+            CConverter.DeviceManagementToBean(info, functionDevice(info))
+            saveDeviceList()
         End Sub
 
         Private Function selectedDevice() As Bean

@@ -7,7 +7,8 @@ Namespace plugin.loader
     ''' <summary>
     ''' Finds what the runtime folder offers: one instance of every non-abstract device plugin
     ''' (AbstractDevicePlugin subclass), and of every external application launcher
-    ''' (IExternalAppLauncher), in the *.dll files of a folder.
+    ''' (IExternalAppLauncher), in the *.dll files of a folder; and the entry classes of the
+    ''' function plugins.
     ''' </summary>
     Public Class CDevicePluginLoader
 
@@ -19,8 +20,23 @@ Namespace plugin.loader
             Return LoadInstances(Of IExternalAppLauncher)(pluginFolder)
         End Function
 
+        ''' <summary>
+        ''' The entry classes of the function plugins: the GUI.CWizardControl of each
+        ''' DRADEVIO.bt.psa.PluginFunction.* assembly. They share no base type; the program
+        ''' creates them with (devices, GUI-settings path, owner, options) and calls Execute.
+        ''' </summary>
+        Public Shared Function LoadFunctionPlugins(ByVal pluginFolder As String) As List(Of Type)
+            Return FindTypes(pluginFolder, Function(candidate) candidate.IsPublic AndAlso candidate.Name = "CWizardControl" AndAlso candidate.Namespace IsNot Nothing AndAlso candidate.Namespace.StartsWith(FUNCTION_PLUGIN_NAMESPACE))
+        End Function
+
+        Public Const FUNCTION_PLUGIN_NAMESPACE As String = "DRADEVIO.bt.psa.PluginFunction."
+
         Private Shared Function LoadInstances(Of T)(ByVal pluginFolder As String) As List(Of T)
-            Dim result As New List(Of T)
+            Return FindTypes(pluginFolder, Function(candidate) candidate.IsClass AndAlso Not candidate.IsAbstract AndAlso GetType(T).IsAssignableFrom(candidate)).ConvertAll(Function(found) CType(Activator.CreateInstance(found), T))
+        End Function
+
+        Private Shared Function FindTypes(ByVal pluginFolder As String, ByVal match As Func(Of Type, Boolean)) As List(Of Type)
+            Dim result As New List(Of Type)
             If Not Directory.Exists(pluginFolder) Then Return result
             For Each fileName As String In Directory.GetFiles(pluginFolder, "*.dll")
                 Dim types As Type()
@@ -34,9 +50,7 @@ Namespace plugin.loader
                     Continue For
                 End Try
                 For Each candidate As Type In types
-                    If candidate IsNot Nothing AndAlso candidate.IsClass AndAlso Not candidate.IsAbstract AndAlso GetType(T).IsAssignableFrom(candidate) Then
-                        result.Add(CType(Activator.CreateInstance(candidate), T))
-                    End If
+                    If candidate IsNot Nothing AndAlso match(candidate) Then result.Add(candidate)
                 Next
             Next
             Return result

@@ -1,0 +1,121 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+
+''' <summary>
+''' Answers a function plug-in's wizard the way a person would (after tests/FunctionPlugins.Tests'
+''' WizardDriver): a timer on the test thread ticks inside each modal loop. File dialogs take
+''' FilePath, the file's password dialog Password, the administrator password dialog
+''' AdminPassword; message boxes are confirmed with their texts kept. On each wizard page every
+''' listed device is selected and Next is clicked once it is enabled; the rows of a result list
+''' are kept in Results.
+''' </summary>
+Friend Class FunctionWizardDriver
+    Implements IDisposable
+
+    Private ReadOnly m_Timer As New Timer With {.Interval = 100}
+    Private ReadOnly m_Done As New HashSet(Of Object)
+    Private m_Ticks As Integer
+
+    Public FilePath As String = ""
+    Public Password As String = ""
+    Public AdminPassword As String = ""
+    Public ReadOnly Messages As New List(Of String)
+    Public ReadOnly Pages As New List(Of String)
+    Public ReadOnly Results As New List(Of String)
+
+    Public Sub New()
+        AddHandler m_Timer.Tick, AddressOf Answer
+        m_Timer.Start()
+    End Sub
+
+    Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
+        Try
+            AnswerTop()
+        Catch ex As Exception
+            Pages.Add("error:" & ex.ToString())
+            If Application.OpenForms.Count > 0 Then Application.OpenForms(Application.OpenForms.Count - 1).DialogResult = DialogResult.Cancel
+        End Try
+    End Sub
+
+    Private Sub AnswerTop()
+        If Application.OpenForms.Count = 0 Then Return
+        Dim dialog As Form = Application.OpenForms(Application.OpenForms.Count - 1)
+        If Not dialog.Visible Then Return
+        m_Ticks += 1
+        If m_Ticks = 600 Then
+            Pages.Add("stuck:" & dialog.GetType().Name)
+            dialog.DialogResult = DialogResult.Cancel
+            Return
+        End If
+        Dim owner As FieldInfo = dialog.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)
+        If owner IsNot Nothing AndAlso TypeOf owner.GetValue(dialog) Is FileDialog Then
+            If Not m_Done.Add(dialog) Then Return
+            For Each box As Control In dialog.Controls
+                If box.GetType() Is GetType(ComboBox) AndAlso CType(box, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then box.Text = FilePath
+            Next
+            Click(dialog, dialog.AcceptButton)
+            Return
+        End If
+        Select Case dialog.GetType().Name
+            Case "MessageBoxForm"
+                If Not m_Done.Add(dialog) Then Return
+                Messages.Add(CStr(dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)))
+                Click(dialog, dialog.AcceptButton)
+            Case "FInputPass"
+                If Not m_Done.Add(dialog) Then Return
+                Find(dialog, "txtPassword").Text = Password
+                Click(dialog, Find(dialog, "OK_Button"))
+            Case "FAdminPassword"
+                If Not m_Done.Add(dialog) Then Return
+                Find(dialog, "txtPassword").Text = AdminPassword
+                Click(dialog, Find(dialog, "btnOK_Acs"))
+            Case "FWizardMain"
+                Dim page As Control = Find(dialog, "pnlClient_No").Controls(0)
+                If m_Done.Add(page) Then
+                    Pages.Add(page.GetType().Name)
+                    Dim pick As Control = Find(page, "btnSelect_Acs")
+                    Dim list As ListView = CType(Find(page, "lstDevice"), ListView)
+                    If list IsNot Nothing Then
+                        For Each item As ListViewItem In list.Items
+                            item.Selected = True
+                        Next
+                        GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(list, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+                    End If
+                    If pick IsNot Nothing Then
+                        Click(dialog, pick)
+                        Return
+                    End If
+                End If
+                Dim nextButton As Button = CType(Find(dialog, "btnNext_Acs"), Button)
+                If nextButton.Enabled AndAlso m_Done.Add(page.GetType().Name & ":next") Then
+                    Dim resultList As ListView = CType(Find(page, "ltvDeviceList"), ListView)
+                    If resultList IsNot Nothing Then Results.AddRange(resultList.Items.Cast(Of ListViewItem)().Select(Function(item) item.Text))
+                    Click(dialog, nextButton)
+                End If
+        End Select
+    End Sub
+
+    ''' <summary>Clicks after this tick has returned, so that a dialog the click opens gets its own ticks.</summary>
+    Private Sub Click(ByVal dialog As Form, ByVal button As IButtonControl)
+        dialog.BeginInvoke(New MethodInvoker(Sub()
+                                                 Try
+                                                     button.PerformClick()
+                                                 Catch ex As Exception
+                                                     Messages.Add(ex.ToString())
+                                                 End Try
+                                             End Sub))
+    End Sub
+
+    Private Shared Function Find(ByVal parent As Control, ByVal name As String) As Control
+        For Each child As Control In parent.Controls
+            If child.Name = name Then Return child
+            Dim found As Control = Find(child, name)
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_Timer.Dispose()
+    End Sub
+End Class

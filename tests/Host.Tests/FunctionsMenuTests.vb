@@ -1,0 +1,130 @@
+Imports System.Windows.Forms
+Imports DRADEVIO.bt.Library.UserAuth.CardPluginLibrary.CryptoController
+Imports DRADEVIO.bt.psda.Core.DataContainer.BeanDefine
+Imports DRADEVIO.bt.psda.Core.DeviceManager.AppUtility
+Imports DRADEVIO.bt.psda.Core.DeviceManager.GUI
+Imports DRADEVIO.bt.psda.Core.DeviceManager.plugin.loader
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+Imports DRADEVIO.OpenAPISDK.BaseLayer
+
+''' <summary>
+''' The device manager's Functions menu: the function plugins found in the runtime folder (003, 119, 141), and the
+''' config-file plugin (003) run from it over two stand-in devices (stubs/OpenApiDevice) of the list.
+''' </summary>
+Public Class FunctionsMenuTests
+    Implements IDisposable
+
+    Private Const ADMIN_PASSWORD As String = "12345678"
+    Private ReadOnly m_Servers As New List(Of OpenApiDevice.DeviceServer)
+    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "HostTests" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly m_Host As FDeviceManager
+
+    Public Sub New()
+        ' The user's data folder (Mono reads it from XDG_DATA_HOME), with the folder the wizard copies the chosen file into.
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", m_Folder)
+        Directory.CreateDirectory(Path.Combine(m_Folder, "SYVOZA JALNEVO", "PSDA", "Systemdata", "data"))
+        Directory.CreateDirectory(Path.Combine(m_Folder, "SYVOZA JALNEVO", "PSDA\Systemdata\data\"))
+        Dim runtime As String = Path.Combine(m_Folder, "runtime")
+        Directory.CreateDirectory(runtime)
+        For Each entry As Type In {GetType(DRADEVIO.bt.psa.PluginFunction.BulkConfigFileSetting.GUI.CWizardControl), GetType(DRADEVIO.bt.psa.PluginFunction.BulkRootCertificateSetting.GUI.CWizardControl), GetType(DRADEVIO.bt.psa.PluginFunction.BulkCopyPlus.GUI.CWizardControl)}
+            File.Copy(entry.Assembly.Location, Path.Combine(runtime, Path.GetFileName(entry.Assembly.Location)))
+        Next
+
+        Dim context As New Bean("AppContext")
+        context.SetValue("AppSystemFolder", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Systemdata"))
+        context.SetValue("CoreDocumentFolder", m_Folder)
+        m_Host = New FDeviceManager(context, New List(Of AbstractDevicePlugin) From {New CTestPlugin()}, CDevicePluginLoader.LoadFunctionPlugins(runtime))
+        For i As Integer = 0 To 1
+            Dim server As New OpenApiDevice.DeviceServer(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device-certificates.xml"))
+            server.Start(0)
+            m_Servers.Add(server)
+            Dim device As Bean = m_Host.DeviceListManager.CreateNewDeviceBean()
+            device.SetValue("RegistrationName", "stand-in " & i)
+            device.SetValue("HostAddress", "127.0.0.1:" & server.Port)
+            device.SetValue("PluginName", GetType(CTestPlugin).FullName)
+            m_Host.DeviceListManager.DeviceList.Add(device)
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_Host.Dispose()
+        For Each server As OpenApiDevice.DeviceServer In m_Servers
+            server.Stop()
+        Next
+        Directory.Delete(m_Folder, True)
+    End Sub
+
+    Private Function FunctionMenu() As ToolStripMenuItem
+        Return m_Host.MainMenuStrip.Items.Cast(Of ToolStripMenuItem)().Single(Function(item) item.Text = "&Functions")
+    End Function
+
+    ''' <summary>Runs 003 from the menu's code path with a settings file; the wizard is answered by the driver.</summary>
+    Private Function RunConfigFileSetting(ByVal settings As Byte(), ByVal driver As FunctionWizardDriver) As CDeviceManagementInfoCollection
+        Dim key(31) As Byte
+        Text.Encoding.UTF8.GetBytes("file-pass").CopyTo(key, 0)
+        Dim crypter As New KMLoadableModuleCrypterLibrary.KMLoadableModuleCrypter
+        crypter.Encrypt_AES_CBC(settings, key)
+        Dim data(crypter.EncryptDataSize - 1) As Byte
+        crypter.EncryptDataGet(data)
+        driver.FilePath = Path.Combine(m_Folder, "cards.bin")
+        File.WriteAllBytes(driver.FilePath, data)
+        driver.Password = "file-pass"
+        driver.AdminPassword = ADMIN_PASSWORD
+        Return m_Host.RunFunction(GetType(DRADEVIO.bt.psa.PluginFunction.BulkConfigFileSetting.GUI.CWizardControl), m_Host.DeviceListManager.DeviceList)
+    End Function
+
+    ''' <summary>The settings the device keeps, decrypted with its administrator password; Nothing when it has none.</summary>
+    Private Function ReadSettings(ByVal server As OpenApiDevice.DeviceServer) As Byte()
+        Dim req As New AppRequest.AppRequest("127.0.0.1:" & server.Port, 0, False, "", "", New DataModels.ExVersion With {.Major = 3, .Minor = 2})
+        Dim login As String = req.Request("AppReqLogin", 0, 0, "<AppReqLogin><OperatorInfo><UserType>Admin</UserType><Password>" & ADMIN_PASSWORD & "</Password></OperatorInfo></AppReqLogin>")
+        Dim authKey As String = Text.RegularExpressions.Regex.Match(login, "<AuthKey>(\w+)</AuthKey>").Groups(1).Value
+        Dim saved As String = Path.Combine(m_Folder, "read" & server.Port & ".cfg")
+        req.Request("AppReqGetConfigFile", 0, 0, "<AppReqGetConfigFile><OperatorInfo><AuthKey>" & authKey & "</AuthKey></OperatorInfo><FileName>ConfigFile</FileName></AppReqGetConfigFile>", saved, True)
+        Dim written As Byte() = Nothing
+        If File.Exists(saved) AndAlso New CCryptoController().DecryptoAndCheckMfpConfigFile(File.ReadAllBytes(saved), ADMIN_PASSWORD, written) Then Return written
+        Return Nothing
+    End Function
+
+    <Fact>
+    Public Sub FunctionsMenuListsTheFunctionPluginsOfTheRuntimeFolder()
+        Assert.Equal({"BulkConfigFileSetting...", "BulkCopyPlus...", "BulkRootCertificateSetting..."}, FunctionMenu().DropDownItems.Cast(Of ToolStripItem)().Select(Function(item) item.Text).OrderBy(Function(t) t))
+    End Sub
+
+    <Fact>
+    Public Sub ConfigFileSettingFromTheMenuWritesToBothDevicesAndReportsEach()
+        Dim settings As Byte() = {10, 20, 30, 40, 50}
+        Using driver As New FunctionWizardDriver
+            Assert.Empty(RunConfigFileSetting(settings, driver))
+            Assert.Equal({"SelectConfigFilePanel", "SelectSourceDevicePanel", "WriteConfigDataResult"}, driver.Pages)
+            Assert.Equal({"Success Label", "Success Label"}, driver.Results)
+        End Using
+        For Each server As OpenApiDevice.DeviceServer In m_Servers
+            Assert.Equal(settings, ReadSettings(server))
+        Next
+        ' every lock that the wizard took is released
+        Assert.Empty(m_Host.DeviceLockManager.LockDeviceTable)
+    End Sub
+
+    <Fact>
+    Public Sub DeviceLockedByAnotherJobIsLeftOutWithItsStatus()
+        Dim locked As Bean = m_Host.DeviceListManager.DeviceList(0)
+        Dim otherJob As Bean = m_Host.DeviceLockManager.GetLockObject()
+        otherJob.SetValue("Key", locked.GetValueAsString("Key"))
+        otherJob.SetValue("JobID", CJobUtility.GetJobID())
+        m_Host.DeviceLockManager.LockDevice(otherJob)
+
+        Using driver As New FunctionWizardDriver
+            Dim skipped As CDeviceManagementInfo = Assert.Single(RunConfigFileSetting({1, 2, 3}, driver).Cast(Of CDeviceManagementInfo)())
+            Assert.Equal("stand-in 0", skipped.RegisterName)
+            Assert.Equal(CDeviceManagementInfo.EFaultStatus.DeviceLock, skipped.FaultStatus)
+            Assert.Contains("stand-in 0", driver.Messages(0))
+            Assert.Equal({"Success Label"}, driver.Results)
+        End Using
+        Assert.Null(ReadSettings(m_Servers(0)))
+        Assert.Equal({1, 2, 3}, ReadSettings(m_Servers(1)))
+        ' the other job still holds its device
+        Assert.False(m_Host.DeviceLockManager.CanEdit(CJobUtility.GetJobID(), locked.GetValueAsString("Key")))
+    End Sub
+
+End Class
