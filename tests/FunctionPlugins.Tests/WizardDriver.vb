@@ -4,8 +4,9 @@ Imports System.Windows.Forms
 ''' <summary>
 ''' Answers a function plug-in's wizard the way a person would: a timer on the test thread ticks
 ''' inside each modal loop. On each wizard page it marks every listed device and goes on when Next
-''' is enabled; file dialogs (Mono's own form) take FilePath, password dialogs Password, and
-''' message boxes are confirmed with their texts kept.
+''' is enabled; file dialogs (Mono's own form) take FilePath, password dialogs Password, the
+''' administrator password dialog AdminPassword, and message boxes are confirmed with their texts
+''' kept. The rows of a result list are kept in Results.
 ''' </summary>
 Friend Class WizardDriver
     Implements IDisposable
@@ -16,9 +17,12 @@ Friend Class WizardDriver
 
     Public FilePath As String = ""
     Public Password As String = ""
+    Public AdminPassword As String = ""
     Public ReadOnly Messages As New List(Of String)
     ''' <summary>The wizard pages seen, in order.</summary>
     Public ReadOnly Pages As New List(Of String)
+    ''' <summary>The rows of the result lists the wizard showed.</summary>
+    Public ReadOnly Results As New List(Of String)
 
     Public Sub New()
         AddHandler m_Timer.Tick, AddressOf Answer
@@ -76,6 +80,10 @@ Friend Class WizardDriver
                 If Not m_Done.Add(dialog) Then Return
                 Find(dialog, "txtPassword").Text = Password
                 Click(dialog, Find(dialog, "OK_Button"))
+            Case "FAdminPassword"
+                If Not m_Done.Add(dialog) Then Return
+                Find(dialog, "txtPassword").Text = AdminPassword
+                Click(dialog, Find(dialog, "btnOK_Acs"))
             Case "FWizardMain"
                 Dim page As Control = Find(dialog, "pnlClient_No").Controls(0)
                 If m_Done.Add(page) Then
@@ -90,14 +98,19 @@ Friend Class WizardDriver
                         Next
                         ' as with the mouse, so that the page enables its buttons
                         GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(list, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
-                        If pick IsNot Nothing Then CType(pick, Button).PerformClick()
-                    ElseIf pick IsNot Nothing Then
+                    End If
+                    ' after this tick, so that a dialog the click opens (an administrator password) gets its own ticks
+                    If pick IsNot Nothing Then
                         Click(dialog, pick)
                         Return
                     End If
                 End If
                 Dim nextButton As Button = CType(Find(dialog, "btnNext_Acs"), Button)
-                If nextButton.Enabled AndAlso m_Done.Add(page.GetType().Name & ":next") Then Click(dialog, nextButton)
+                If nextButton.Enabled AndAlso m_Done.Add(page.GetType().Name & ":next") Then
+                    Dim resultList As ListView = CType(Find(page, "ltvDeviceList"), ListView)
+                    If resultList IsNot Nothing Then Results.AddRange(resultList.Items.Cast(Of ListViewItem)().Select(Function(item) item.Text))
+                    Click(dialog, nextButton)
+                End If
         End Select
     End Sub
 

@@ -60,7 +60,7 @@ Public Class FunctionsMenuTests
     End Function
 
     ''' <summary>Runs 003 from the menu's code path with a settings file; the wizard is answered by the driver.</summary>
-    Private Function RunConfigFileSetting(ByVal settings As Byte(), ByVal driver As FunctionWizardDriver) As CDeviceManagementInfoCollection
+    Private Function RunConfigFileSetting(ByVal settings As Byte(), ByVal driver As WizardDriver) As CDeviceManagementInfoCollection
         Dim key(31) As Byte
         Text.Encoding.UTF8.GetBytes("file-pass").CopyTo(key, 0)
         Dim crypter As New KMLoadableModuleCrypterLibrary.KMLoadableModuleCrypter
@@ -94,7 +94,7 @@ Public Class FunctionsMenuTests
     <Fact>
     Public Sub ConfigFileSettingFromTheMenuWritesToBothDevicesAndReportsEach()
         Dim settings As Byte() = {10, 20, 30, 40, 50}
-        Using driver As New FunctionWizardDriver
+        Using driver As New WizardDriver
             Assert.Empty(RunConfigFileSetting(settings, driver))
             Assert.Equal({"SelectConfigFilePanel", "SelectSourceDevicePanel", "WriteConfigDataResult"}, driver.Pages)
             Assert.Equal({"Success Label", "Success Label"}, driver.Results)
@@ -114,7 +114,7 @@ Public Class FunctionsMenuTests
         otherJob.SetValue("JobID", CJobUtility.GetJobID())
         m_Host.DeviceLockManager.LockDevice(otherJob)
 
-        Using driver As New FunctionWizardDriver
+        Using driver As New WizardDriver
             Dim skipped As CDeviceManagementInfo = Assert.Single(RunConfigFileSetting({1, 2, 3}, driver).Cast(Of CDeviceManagementInfo)())
             Assert.Equal("stand-in 0", skipped.RegisterName)
             Assert.Equal(CDeviceManagementInfo.EFaultStatus.DeviceLock, skipped.FaultStatus)
