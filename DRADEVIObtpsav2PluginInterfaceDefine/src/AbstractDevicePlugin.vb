@@ -108,8 +108,12 @@ Namespace Global.DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
             Return New IDevice() {ConvertToV2DataFormat(fileName, cryptoKey)}
         End Function
 
+        ''' <summary>
+        ''' Whether the plugin's models take one of the program's standard functions (the function
+        ''' plugins' bulk jobs among them): all of them, unless a plugin keeps its own table.
+        ''' </summary>
         Public Overridable Function CanOperateFunction(ByVal _func As CEnumDefine.EFunction, ByVal sysOid As String) As Boolean
-            Return False
+            Return True
         End Function
 
         ''' <summary>

@@ -17,10 +17,6 @@ Public MustInherit Class CAbstractTestPlugin
     Public Overrides Function ConfirmAdmin(ByVal password As String, ByVal parentForm As Form) As Boolean
         Return password = "admin"
     End Function
-    ''' <summary>The test model takes every function, the function plugins' too.</summary>
-    Public Overrides Function CanOperateFunction(ByVal _func As CEnumDefine.EFunction, ByVal sysOid As String) As Boolean
-        Return True
-    End Function
     Public Overrides Function SaveLocalFile(ByVal loadFilename As String, ByVal loadCryptoKey As String, ByVal saveFileName As String, ByVal saveCryptoKey As String) As Boolean
         Return False
     End Function
