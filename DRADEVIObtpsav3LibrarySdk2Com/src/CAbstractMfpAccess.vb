@@ -44,6 +44,24 @@ Public MustInherit Class CAbstractMfpAccess
     Public Shared Property VLANDeviceSource As Boolean
     ''' <summary>True when a device's second (VLAN) network may be a bulk copy's destination.</summary>
     Public Shared Property NW2AsDestinationSupported As Boolean
+    ''' <summary>Which network of the device the access reads or writes.</summary>
+    Public Property TypeOfOperation As CDevice.VLANCase
+    ''' <summary>The addresses of the checked devices whose second (VLAN) network is in use.</summary>
+    Public ReadOnly Property VLANEnabledDeviceList As New List(Of String)
+    ''' <summary>True when the device takes eight-digit track numbers.</summary>
+    Public Property CanEightDigits As Boolean
+    ''' <summary>True when a write that went through has something the user should look at.</summary>
+    Public Property DispWarning As Boolean
+    ''' <summary>True when the devices of the job include one with a PKI card.</summary>
+    Public Property IncludePKIDevice As Boolean
+
+    ''' <summary>
+    ''' True when a device may have a second (VLAN) network, so that CDeviceVLANSupportConfirm asks
+    ''' it: any device whose system OID is known; the device's own answer decides.
+    ''' </summary>
+    Public Shared Function IsVLANSupportedDevice(ByVal sysOID As String) As Boolean
+        Return Not String.IsNullOrEmpty(sysOID)
+    End Function
 
     ''' <summary>How far the access has got (0 to 100), with the device's address.</summary>
     Public Event OnProgressEvent(ByVal hostAddress As String, ByVal progressValue As Double)

@@ -8,7 +8,7 @@ Imports DRADEVIO.bt.psa.v3.DataObjectV30B.Device.Common
 ''' has locked is not written.
 ''' </summary>
 Public Class CBulkCopyWrite
-    Inherits CBulkCopyAccess
+    Inherits CEntryAccess
 
     Private ReadOnly m_Source As CDevice
     Private ReadOnly m_Authentication As Boolean
@@ -47,12 +47,6 @@ Public Class CBulkCopyWrite
     ''' <summary>A numbered entry that the device holds (not an empty slot, not deleted).</summary>
     Private Shared Function IsEntry(ByVal number As String, ByVal flag As CEnumDefine.EEditFlag) As Boolean
         Return Not String.IsNullOrEmpty(number) AndAlso flag <> CEnumDefine.EEditFlag.NotRegistered AndAlso flag <> CEnumDefine.EEditFlag.Deleted
-    End Function
-
-    Private Function SetEntry(ByVal family As String, ByVal entryXml As String) As Boolean
-        Return Send("AppReqSet" & family, String.Format( _
-            "<AppReqSet{0}><OperatorInfo><AuthKey>{1}</AuthKey></OperatorInfo><CreateCondition><Auto>false</Auto><OverWrite>true</OverWrite></CreateCondition><LockKey>{2}</LockKey>{3}</AppReqSet{0}>", _
-            family, m_AuthKey, m_LockKey, entryXml)) IsNot Nothing
     End Function
 
 End Class
