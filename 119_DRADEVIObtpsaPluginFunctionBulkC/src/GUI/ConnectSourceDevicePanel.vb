@@ -336,6 +336,10 @@ Public Class ConnectSourceDevicePanel
 
         Catch ex As Exception
         End Try
+        ' A dialog the device's task made on this pool thread (FSSLNone) set its forms'
+        ' SynchronizationContext here. The thread goes back to the pool without it: under Mono, web
+        ' requests that later continue on it would post to the UI thread, which may be waiting for them.
+        SynchronizationContext.SetSynchronizationContext(Nothing)
         ' Returns Nothing if the failure came before the task was built, otherwise the task as far
         ' as it was configured.
         Return task
