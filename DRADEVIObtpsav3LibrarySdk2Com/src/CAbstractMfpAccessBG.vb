@@ -3,10 +3,10 @@ Imports DRADEVIO.bt.psa.v3.Library.Sdk2Com.BulkCertificate
 ''' <summary>
 ''' An access run on a BackgroundWorker's thread: it reports its progress (the TargetDevice as
 ''' UserState) and its end (a CCertificateSettingResult as Result) through its own events, which
-''' the caller's handlers take over.
+''' the caller's handlers take over. Its session is CBulkCopyAccess.RunAccess.
 ''' </summary>
 Public MustInherit Class CAbstractMfpAccessBG
-    Inherits CAbstractMfpAccess
+    Inherits CBulkCopyAccess
 
     Public Event OnProgressChanged(ByVal sender As Object, ByVal e As ProgressChangedEventArgs)
     Public Event OnRunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)
@@ -19,17 +19,15 @@ Public MustInherit Class CAbstractMfpAccessBG
     Protected Sub New(ByVal worker As BackgroundWorker, ByVal logFolder As String)
         MyBase.New(logFolder)
         m_Worker = worker
+        AddHandler OnProgressEvent, Sub(host As String, value As Double) ReportProgress(CInt(value))
     End Sub
 
     Protected Sub ReportProgress(ByVal percent As Integer)
         RaiseEvent OnProgressChanged(m_Worker, New ProgressChangedEventArgs(percent, TargetDevice))
     End Sub
 
-    ''' <summary>Saves the log and reports the end with the device and its outcome.</summary>
+    ''' <summary>Reports the end with the device and its outcome.</summary>
     Protected Sub Complete(ByVal success As Boolean)
-        Result = success
-        WriteLog("Result", success)
-        SaveLog()
         Dim outcome As New CCertificateSettingResult
         With outcome
             .Device = TargetDevice
@@ -45,24 +43,9 @@ Public MustInherit Class CAbstractMfpAccessBG
         RaiseEvent OnRunWorkerCompleted(m_Worker, New RunWorkerCompletedEventArgs(outcome, Nothing, False))
     End Sub
 
-    ''' <summary>
-    ''' Runs the steps between login/lock and unlock/logout; the unlock and logout run whatever
-    ''' the steps gave. withLock False leaves the device unlocked (a read).
-    ''' </summary>
+    ''' <summary>RunAccess (withLock False leaves the device unlocked: a read), then the end reported.</summary>
     Protected Function RunSession(ByVal title As String, ByVal withLock As Boolean, ByVal steps As Func(Of Boolean)) As Boolean
-        StartLog(title)
-        ReportProgress(0)
-        Dim success As Boolean = False
-        If InitAppReq() AndAlso Login() Then
-            ReportProgress(10)
-            If Not withLock OrElse EnterDeviceLock() Then
-                ReportProgress(20)
-                success = steps()
-                If withLock Then success = ExitDeviceLock() AndAlso success
-            End If
-            success = Logout() AndAlso success
-        End If
-        ReportProgress(100)
+        Dim success As Boolean = RunAccess(title, withLock, steps)
         Complete(success)
         Return success
     End Function

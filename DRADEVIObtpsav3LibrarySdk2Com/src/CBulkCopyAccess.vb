@@ -2,7 +2,8 @@ Imports System.Reflection
 
 ''' <summary>
 ''' What the bulk-copy accesses (CBulkCopyLoad, CBulkCopyDestinationConfirm, CBulkCopyWrite)
-''' share: a session with the device around their own steps, and the copy of device data between
+''' share: a session with the device around their own steps (the background accesses,
+''' CAbstractMfpAccessBG, run it too), and the copy of device data between
 ''' data-object versions and to and from OpenAPI messages, property by property by name.
 ''' </summary>
 Public MustInherit Class CBulkCopyAccess
