@@ -11,23 +11,19 @@ Public Class CBulkCopyDestinationConfirm
 
     Private ReadOnly m_DoAuth As Boolean
     Private ReadOnly m_DoAddress As Boolean
-    Private ReadOnly m_VLANCase As CDevice.VLANCase
 
     Public Sub New(ByVal logFolder As String, ByVal doAuth As Boolean, ByVal doAddress As Boolean, ByVal vlanCase As CDevice.VLANCase, ByVal deviceInfo As CDeviceManagementInfo)
         MyBase.New(logFolder)
         m_DoAuth = doAuth
         m_DoAddress = doAddress
-        m_VLANCase = vlanCase
+        TypeOfOperation = vlanCase
         TargetDevice = New CDevice
         TargetDevice.ModelName = deviceInfo.ModelName
         TargetDevice.SysName = deviceInfo.SysName
     End Sub
 
-    ''' <summary>The outcome holds for both networks of the device when the access went over its second one.</summary>
     Public Overrides Function Execute() As Boolean
-        Dim success As Boolean = RunAccess("BulkCopyDestinationConfirm", False, AddressOf ReadDevice)
-        ResultVLAN = success AndAlso (m_VLANCase = CDevice.VLANCase.Sub OrElse m_VLANCase = CDevice.VLANCase.Both)
-        Return success
+        Return RunOnNetwork("BulkCopyDestinationConfirm", False, AddressOf ReadDevice)
     End Function
 
     Private Function ReadDevice() As Boolean

@@ -15,7 +15,6 @@ Public Class CBulkCopyWrite
     Private ReadOnly m_AddressBook As Boolean
     Private ReadOnly m_Administrator As Boolean
     Private ReadOnly m_CustomAll As Boolean
-    Private ReadOnly m_VLANCase As CDevice.VLANCase
 
     Public Sub New(ByVal source As CDevice, ByVal logFolder As String, ByVal authentication As Boolean, ByVal addressBook As Boolean, ByVal administrator As Boolean, ByVal customAll As Boolean, ByVal vlanCase As CDevice.VLANCase)
         MyBase.New(logFolder)
@@ -24,13 +23,11 @@ Public Class CBulkCopyWrite
         m_AddressBook = addressBook
         m_Administrator = administrator
         m_CustomAll = customAll
-        m_VLANCase = vlanCase
+        TypeOfOperation = vlanCase
     End Sub
 
     Public Overrides Function Execute() As Boolean
-        Dim success As Boolean = RunAccess("BulkCopyWrite", True, AddressOf WriteDevice)
-        ResultVLAN = success AndAlso (m_VLANCase = CDevice.VLANCase.Sub OrElse m_VLANCase = CDevice.VLANCase.Both)
-        Return success
+        Return RunOnNetwork("BulkCopyWrite", True, AddressOf WriteDevice)
     End Function
 
     Private Function WriteDevice() As Boolean

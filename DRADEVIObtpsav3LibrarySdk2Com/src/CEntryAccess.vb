@@ -15,6 +15,16 @@ Public MustInherit Class CEntryAccess
     End Sub
 
     ''' <summary>
+    ''' RunAccess over the network TypeOfOperation names; the outcome holds for both networks of the
+    ''' device when the access went over its second one.
+    ''' </summary>
+    Protected Function RunOnNetwork(ByVal title As String, ByVal withLock As Boolean, ByVal steps As Func(Of Boolean)) As Boolean
+        Dim success As Boolean = RunAccess(title, withLock, steps)
+        ResultVLAN = success AndAlso (TypeOfOperation = CDevice.VLANCase.Sub OrElse TypeOfOperation = CDevice.VLANCase.Both)
+        Return success
+    End Function
+
+    ''' <summary>
     ''' Reads the list of AppReqGet&lt;family&gt; a page at a time and hands each entryName element that
     ''' has a keyName to take; conditionFields go into the &lt;condition&gt; element before its ObtainCondition.
     ''' </summary>

@@ -12,11 +12,8 @@ Public Class CGetAddress
         TargetDevice = New CDevice
     End Sub
 
-    ''' <summary>The outcome holds for both networks of the device when the access went over its second one.</summary>
     Public Overrides Function Execute() As Boolean
-        Dim success As Boolean = RunAccess("GetAddress", False, AddressOf ReadAddress)
-        ResultVLAN = success AndAlso (TypeOfOperation = CDevice.VLANCase.Sub OrElse TypeOfOperation = CDevice.VLANCase.Both)
-        Return success
+        Return RunOnNetwork("GetAddress", False, AddressOf ReadAddress)
     End Function
 
     Private Function ReadAddress() As Boolean

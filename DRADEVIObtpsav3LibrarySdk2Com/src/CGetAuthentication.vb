@@ -15,11 +15,8 @@ Public Class CGetAuthentication
         TargetDevice = New CDevice
     End Sub
 
-    ''' <summary>The outcome holds for both networks of the device when the access went over its second one.</summary>
     Public Overrides Function Execute() As Boolean
-        Dim success As Boolean = RunAccess("GetAuthentication", False, AddressOf ReadAuthentication)
-        ResultVLAN = success AndAlso (TypeOfOperation = CDevice.VLANCase.Sub OrElse TypeOfOperation = CDevice.VLANCase.Both)
-        Return success
+        Return RunOnNetwork("GetAuthentication", False, AddressOf ReadAuthentication)
     End Function
 
     Private Function ReadAuthentication() As Boolean

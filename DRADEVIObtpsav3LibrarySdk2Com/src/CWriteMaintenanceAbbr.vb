@@ -13,11 +13,8 @@ Public Class CWriteMaintenanceAbbr
         Me.TypeOfOperation = typeOfOperation
     End Sub
 
-    ''' <summary>The outcome holds for both networks of the device when the access went over its second one.</summary>
     Public Overrides Function Execute() As Boolean
-        Dim success As Boolean = RunAccess("WriteMaintenanceAbbr", True, AddressOf WriteAbbrs)
-        ResultVLAN = success AndAlso (TypeOfOperation = CDevice.VLANCase.Sub OrElse TypeOfOperation = CDevice.VLANCase.Both)
-        Return success
+        Return RunOnNetwork("WriteMaintenanceAbbr", True, AddressOf WriteAbbrs)
     End Function
 
     Private Function WriteAbbrs() As Boolean

@@ -10,18 +10,10 @@ Imports EEditFlag = DRADEVIO.bt.psa.v3.DataObjectV30B.Device.Common.CEnumDefine.
 ''' (stubs/OpenApiDevice) started in process with this folder's device-maintenance.xml.
 ''' </summary>
 Public Class MaintenanceTests
-    Implements IDisposable
-
-    Private ReadOnly m_Device As New OpenApiDevice.DeviceServer(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device-maintenance.xml"))
-    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "MaintenanceTests" & Guid.NewGuid().ToString("N"))
+    Inherits StandInDeviceTest
 
     Public Sub New()
-        m_Device.Start(0)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        m_Device.Stop()
-        If Directory.Exists(m_Folder) Then Directory.Delete(m_Folder, True)
+        MyBase.New("device-maintenance.xml")
     End Sub
 
     Private Function Run(ByVal access As CAbstractMfpAccess, Optional ByVal password As String = "12345678") As CAbstractMfpAccess

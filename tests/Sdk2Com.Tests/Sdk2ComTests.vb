@@ -10,18 +10,10 @@ Imports EEditFlag = DRADEVIO.bt.psa.v3.DataObjectV30B.Device.Common.CEnumDefine.
 ''' process with this folder's device-certificates.xml.
 ''' </summary>
 Public Class Sdk2ComTests
-    Implements IDisposable
-
-    Private ReadOnly m_Device As New OpenApiDevice.DeviceServer(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device-certificates.xml"))
-    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "Sdk2ComTests" & Guid.NewGuid().ToString("N"))
+    Inherits StandInDeviceTest
 
     Public Sub New()
-        m_Device.Start(0)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        m_Device.Stop()
-        If Directory.Exists(m_Folder) Then Directory.Delete(m_Folder, True)
+        MyBase.New("device-certificates.xml")
     End Sub
 
     Private Function Run(ByVal access As CAbstractMfpAccessBG, ByVal device As CDevice) As CCertificateSettingResult
