@@ -146,6 +146,24 @@ Public MustInherit Class CAbstractMfpAccess
         Return m_LockKey <> ""
     End Function
 
+    ''' <summary>
+    ''' The device's audit log before a write: "Full" stops it, and "NearFull" when
+    ''' AbortWithAuditLogNearFull is set (LogStatusString keeps the state that stopped it). A device
+    ''' that keeps no audit log (GeneralNotSupported) passes.
+    ''' </summary>
+    Protected Function AuditLogAllowsWrite() As Boolean
+        Dim reply As XmlDocument = Send("AppReqGetLogStatus", String.Format( _
+            "<AppReqGetLogStatus><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo></AppReqGetLogStatus>", m_AuthKey))
+        If reply Is Nothing Then Return m_ErrorDetails = "GeneralNotSupported"
+        Dim status As String = TextOf(reply, "//*[local-name()='AuditLog']")
+        If status = "Full" OrElse (status = "NearFull" AndAlso AbortWithAuditLogNearFull) Then
+            LogStatusString = status
+            WriteLog("AuditLog", False, status)
+            Return False
+        End If
+        Return True
+    End Function
+
     Protected Function ExitDeviceLock() As Boolean
         Return Send("AppReqExitDeviceLock", String.Format( _
             "<AppReqExitDeviceLock><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey></AppReqExitDeviceLock>", _

@@ -27,7 +27,7 @@ Public MustInherit Class CBulkCopyAccess
             RaiseProgress(10)
             If Not withLock OrElse EnterDeviceLock() Then
                 RaiseProgress(20)
-                success = steps()
+                success = (Not withLock OrElse AuditLogAllowsWrite()) AndAlso steps()
                 If withLock Then success = ExitDeviceLock() AndAlso success
             End If
             success = Logout() AndAlso success

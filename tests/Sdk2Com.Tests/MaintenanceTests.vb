@@ -129,4 +129,17 @@ Public Class MaintenanceTests
         Assert.Equal(2, ReadAuthentication().UserCollection.Count)
     End Sub
 
+    <Fact>
+    Public Sub ANearlyFullAuditLogStopsTheWriteWhenTheOptionSaysSo()
+        Dim device As New CDevice
+        Dim deleted As New CUserInfo With {.EditFlag = EEditFlag.Delete}
+        deleted.AuthUserSetting.AuthNo = "1"
+        device.DeviceData.Authentication.UserCollection.Add(deleted)
+        Dim access As New CWriteMaintenanceUser(m_Folder) With {.AbortWithAuditLogNearFull = True}
+
+        Assert.False(Write(access, device))
+        Assert.Equal("NearFull", access.LogStatusString)
+        Assert.Equal(2, ReadAuthentication().UserCollection.Count)
+    End Sub
+
 End Class
