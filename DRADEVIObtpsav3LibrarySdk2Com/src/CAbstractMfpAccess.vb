@@ -91,6 +91,34 @@ Public MustInherit Class CAbstractMfpAccess
 
 #Region "session"
     ''' <summary>
+    ''' Logs in (and locks the device when withLock), runs steps, then unlocks and logs out whatever
+    ''' the steps gave; the outcome is Result and the log is saved.
+    ''' </summary>
+    Protected Function RunAccess(ByVal title As String, ByVal withLock As Boolean, ByVal steps As Func(Of Boolean)) As Boolean
+        StartLog(title)
+        RaiseProgress(0)
+        Dim success As Boolean = False
+        If InitAppReq() AndAlso Login() Then
+            RaiseProgress(10)
+            If Not withLock OrElse EnterDeviceLock() Then
+                RaiseProgress(20)
+                success = (Not withLock OrElse AuditLogAllowsWrite()) AndAlso steps()
+                If withLock Then success = ExitDeviceLock() AndAlso success
+            End If
+            success = Logout() AndAlso success
+        End If
+        Return Finish(success)
+    End Function
+
+    Protected Function Finish(ByVal success As Boolean) As Boolean
+        RaiseProgress(100)
+        Result = success
+        WriteLog("Result", success)
+        SaveLog()
+        Return success
+    End Function
+
+    ''' <summary>
     ''' Reads the device's OpenAPI version from its description and prepares the request. An
     ''' address-less device, or one whose description cannot be read, fails.
     ''' </summary>

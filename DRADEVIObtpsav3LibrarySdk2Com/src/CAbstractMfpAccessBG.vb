@@ -3,10 +3,10 @@ Imports DRADEVIO.bt.psa.v3.Library.Sdk2Com.BulkCertificate
 ''' <summary>
 ''' An access run on a BackgroundWorker's thread: it reports its progress (the TargetDevice as
 ''' UserState) and its end (a CCertificateSettingResult as Result) through its own events, which
-''' the caller's handlers take over. Its session is CBulkCopyAccess.RunAccess.
+''' the caller's handlers take over. Its session is RunAccess.
 ''' </summary>
 Public MustInherit Class CAbstractMfpAccessBG
-    Inherits CBulkCopyAccess
+    Inherits CAbstractMfpAccess
 
     Public Event OnProgressChanged(ByVal sender As Object, ByVal e As ProgressChangedEventArgs)
     Public Event OnRunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)

@@ -2,9 +2,8 @@ Imports System.Reflection
 
 ''' <summary>
 ''' What the bulk-copy accesses (CBulkCopyLoad, CBulkCopyDestinationConfirm, CBulkCopyWrite)
-''' share: a session with the device around their own steps (the background accesses,
-''' CAbstractMfpAccessBG, run it too), and the copy of device data between
-''' data-object versions and to and from OpenAPI messages, property by property by name.
+''' share: the copy of device data between data-object versions and to and from OpenAPI
+''' messages, property by property by name.
 ''' </summary>
 Public MustInherit Class CBulkCopyAccess
     Inherits CAbstractMfpAccess
@@ -14,34 +13,6 @@ Public MustInherit Class CBulkCopyAccess
     Protected Sub New(ByVal logFolder As String)
         MyBase.New(logFolder)
     End Sub
-
-    ''' <summary>
-    ''' Logs in (and locks the device when withLock), runs steps, then unlocks and logs out whatever
-    ''' the steps gave; the outcome is Result and the log is saved.
-    ''' </summary>
-    Protected Function RunAccess(ByVal title As String, ByVal withLock As Boolean, ByVal steps As Func(Of Boolean)) As Boolean
-        StartLog(title)
-        RaiseProgress(0)
-        Dim success As Boolean = False
-        If InitAppReq() AndAlso Login() Then
-            RaiseProgress(10)
-            If Not withLock OrElse EnterDeviceLock() Then
-                RaiseProgress(20)
-                success = (Not withLock OrElse AuditLogAllowsWrite()) AndAlso steps()
-                If withLock Then success = ExitDeviceLock() AndAlso success
-            End If
-            success = Logout() AndAlso success
-        End If
-        Return Finish(success)
-    End Function
-
-    Protected Function Finish(ByVal success As Boolean) As Boolean
-        RaiseProgress(100)
-        Result = success
-        WriteLog("Result", success)
-        SaveLog()
-        Return success
-    End Function
 
 #Region "copy by name"
     ''' <summary>

@@ -4,7 +4,7 @@
 ''' not locked.
 ''' </summary>
 Public Class CDeviceVLANSupportConfirm
-    Inherits CEntryAccess
+    Inherits CAbstractMfpAccess
 
     Public Sub New(ByVal logFolder As String)
         MyBase.New(logFolder)

@@ -35,6 +35,15 @@ Public Class MaintenanceTests
         Return read.TargetDevice.DeviceDataB02.Authentication
     End Function
 
+    ''' <summary>A user write that deletes user 1.</summary>
+    Private Function UserOneDeleted() As CDevice
+        Dim device As New CDevice
+        Dim deleted As New CUserInfo With {.EditFlag = EEditFlag.Delete}
+        deleted.AuthUserSetting.AuthNo = "1"
+        device.DeviceData.Authentication.UserCollection.Add(deleted)
+        Return device
+    End Function
+
     Private Function Names(ByVal abbrs As CAbbrCollection) As String()
         Return abbrs.Cast(Of CAbbr)().Select(Function(a) a.AbbrNo & ":" & a.Name).ToArray()
     End Function
@@ -118,11 +127,7 @@ Public Class MaintenanceTests
 
     <Fact>
     Public Sub ARefusedLoginWritesNothing()
-        Dim device As New CDevice
-        Dim deleted As New CUserInfo With {.EditFlag = EEditFlag.Delete}
-        deleted.AuthUserSetting.AuthNo = "1"
-        device.DeviceData.Authentication.UserCollection.Add(deleted)
-        Dim access As New CWriteMaintenanceUser(m_Folder) With {.TargetDevice = device}
+        Dim access As New CWriteMaintenanceUser(m_Folder) With {.TargetDevice = UserOneDeleted()}
 
         Assert.False(Run(access, "wrong").Result)
         Assert.Contains("Login NG OpenApiPasswordMismatch", File.ReadAllText(Path.Combine(m_Folder, access.LogFileName)))
@@ -131,13 +136,9 @@ Public Class MaintenanceTests
 
     <Fact>
     Public Sub ANearlyFullAuditLogStopsTheWriteWhenTheOptionSaysSo()
-        Dim device As New CDevice
-        Dim deleted As New CUserInfo With {.EditFlag = EEditFlag.Delete}
-        deleted.AuthUserSetting.AuthNo = "1"
-        device.DeviceData.Authentication.UserCollection.Add(deleted)
         Dim access As New CWriteMaintenanceUser(m_Folder) With {.AbortWithAuditLogNearFull = True}
 
-        Assert.False(Write(access, device))
+        Assert.False(Write(access, UserOneDeleted()))
         Assert.Equal("NearFull", access.LogStatusString)
         Assert.Equal(2, ReadAuthentication().UserCollection.Count)
     End Sub
