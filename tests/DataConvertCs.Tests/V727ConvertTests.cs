@@ -13,35 +13,19 @@ namespace DataConvertCs.Tests
         [Fact]
         public void V20DataGoesUpToV727AndBack()
         {
-            var data = new V20.CDeviceData();
             // A fax entry: going down, V727toV31 leaves e-mail entries out by design.
-            var fax = new V20.Address.CAbbr();
-            fax.AbbrNo = "0001";
-            fax.Name = "Sales";
-            fax.EditFlag = V20.Common.CEnumDefine.EEditFlag.Registered;
-            fax.SendConfiguration.AddressInfo.SendMode = "Fax";
-            fax.SendConfiguration.AddressInfo.FaxMode.PhoneNumber = "0312345678";
-            data.Address.AbbrCollection.Add(fax);
-            var user = new V20.UserAuth.CUserInfo();
-            user.AuthUserSetting.UserName = "alice";
-            user.AuthUserSetting.AuthNo = "1";
-            user.EditFlag = V20.Common.CEnumDefine.EEditFlag.Appended;
-            data.Authentication.UserCollection.Add(user);
-            var track = new V20.UserAuth.CTrackInfo();
-            track.TrackSetting.TrackID = "10";
-            track.TrackSetting.TrackName = "Accounting";
-            data.Authentication.TrackCollection.Add(track);
+            var data = V20Sample.NewData(fax: true);
 
-            V727.CDeviceData v722 = V20toV727.CConvertDevice.DataDatatoV727(data, new CAppOption(), false);
+            V727.CDeviceData v727 = V20toV727.CConvertDevice.DataDatatoV727(data, new CAppOption(), false);
 
-            V727.Address.CAbbr abbr = v722.Address.AbbrCollection[0];
+            V727.Address.CAbbr abbr = v727.Address.AbbrCollection[0];
             Assert.Equal("Sales", abbr.Name);
             Assert.Equal("0312345678", abbr.SendConfiguration.AddressInfo.FaxMode.PhoneNumber);
-            Assert.Equal("alice", v722.Authentication.UserCollection[0].AuthUserSetting.UserName);
-            Assert.Equal(V727.Common.CEnumDefine.EEditFlag.Appended, v722.Authentication.UserCollection[0].EditFlag);
-            Assert.Equal("Accounting", v722.Authentication.TrackCollection[0].TrackSetting.TrackName);
+            Assert.Equal("alice", v727.Authentication.UserCollection[0].AuthUserSetting.UserName);
+            Assert.Equal(V727.Common.CEnumDefine.EEditFlag.Appended, v727.Authentication.UserCollection[0].EditFlag);
+            Assert.Equal("Accounting", v727.Authentication.TrackCollection[0].TrackSetting.TrackName);
 
-            V20.CDeviceData back = V727toV20.CConvertDevice.DataDataToV20(v722, new CAppOption());
+            V20.CDeviceData back = V727toV20.CConvertDevice.DataDataToV20(v727, new CAppOption());
 
             Assert.Equal("0312345678", back.Address.AbbrCollection[0].SendConfiguration.AddressInfo.FaxMode.PhoneNumber);
             Assert.Equal("alice", back.Authentication.UserCollection[0].AuthUserSetting.UserName);

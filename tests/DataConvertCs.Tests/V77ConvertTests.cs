@@ -13,23 +13,7 @@ namespace DataConvertCs.Tests
         [Fact]
         public void V20DataGoesUpToV77AndBack()
         {
-            var data = new V20.CDeviceData();
-            var mail = new V20.Address.CAbbr();
-            mail.AbbrNo = "0001";
-            mail.Name = "Sales";
-            mail.EditFlag = V20.Common.CEnumDefine.EEditFlag.Registered;
-            mail.SendConfiguration.AddressInfo.SendMode = "Email";
-            mail.SendConfiguration.AddressInfo.EmailMode.ToInfo = "sales@example.com";
-            data.Address.AbbrCollection.Add(mail);
-            var user = new V20.UserAuth.CUserInfo();
-            user.AuthUserSetting.UserName = "alice";
-            user.AuthUserSetting.AuthNo = "1";
-            user.EditFlag = V20.Common.CEnumDefine.EEditFlag.Appended;
-            data.Authentication.UserCollection.Add(user);
-            var track = new V20.UserAuth.CTrackInfo();
-            track.TrackSetting.TrackID = "10";
-            track.TrackSetting.TrackName = "Accounting";
-            data.Authentication.TrackCollection.Add(track);
+            var data = V20Sample.NewData();
 
             V77.CDeviceData v77 = V20toV77.CConvertDevice.DataDatatoV77(data, new CAppOption(), false);
 
