@@ -404,17 +404,17 @@ Public Class CSuperSequence
             
             idUserCnt = 0
 
-            ' Only users flagged Editor, Insert or Delete are written. Unflagged users take no
+            ' Only users flagged Modified, Appended or Deleted are written. Unflagged users take no
             ' index, so the header still goes with the first row that is written.
             For i = 0 To objuser.Count - 1
                 Select Case objuser(i).EditFlag
-                    Case DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Editor
+                    Case DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Modified
                         insertUSer.Append(GetUserUpdateInfo(objuser(i), idUserCnt))
                         idUserCnt += 1
-                    Case DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Insert
+                    Case DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Appended
                         insertUSer.Append(GetUserUpdateInfo(objuser(i), idUserCnt))
                         idUserCnt += 1
-                    Case DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Deleted
                         insertUSer.Append(GetUserDeleteInfo(objuser(i), idUserCnt))
                         idUserCnt += 1
                 End Select
@@ -426,17 +426,17 @@ Public Class CSuperSequence
             
             idCnt = 0
 
-            ' Groups follow the same rule as users. Only Editor, Insert and Delete rows are sent,
+            ' Groups follow the same rule as users. Only Modified, Appended and Deleted rows are sent,
             ' and idCnt counts only those rows.
             For i = 0 To objtrack.Count - 1
                 Select Case objtrack(i).EditFlag
-                    Case DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Editor
+                    Case DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Modified
                         insertTrack.Append(GetTrackUpdateInfo(objtrack(i), idCnt))
                         idCnt += 1
-                    Case DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Insert
+                    Case DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Appended
                         insertTrack.Append(GetTrackUpdateInfo(objtrack(i), idCnt))
                         idCnt += 1
-                    Case DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Deleted
                         insertTrack.Append(GetTrackDeleteInfo(objtrack(i), idCnt))
                         idCnt += 1
                 End Select
