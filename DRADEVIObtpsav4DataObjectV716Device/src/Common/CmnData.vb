@@ -121,6 +121,10 @@ Namespace Common
             ErrorModify
             DeleteError
             RegisterError
+            ' The states that plug-in 039's address clear (Utility.CAddressSetting) sets: not to be sent, to be written.
+            None
+            Insert
+            Update
         End Enum
 
         '[20091126]Table  Version12.30
