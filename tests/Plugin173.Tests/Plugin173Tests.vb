@@ -44,10 +44,11 @@ Public Class Plugin173Tests
     Private Function NewPlugin(Optional ByVal localFileName As String = Nothing) As CiOpPh20Plugin
         Dim plugin As New CiOpPh20Plugin With {.DataFolderPath = m_Folder & Path.DirectorySeparatorChar, .LogFolderPath = m_Folder, .HelpFolderPath = m_Folder, .CryptoKey = CryptoKey, .MessageBoxTitle = "Plugin173Tests"}
         Dim dmi As New CDeviceManagementInfo With {.HostAddress = "127.0.0.1:" & m_Device.Port, .RegisterName = "stand-in"}
-        ' The address book and the users and tracks (Authority) are read, nothing else.
+        ' The address book and the users and tracks (read under Authority, written under Authentication) are
+        ' read, nothing else.
         For Each func As PluginDefine.CEnumDefine.EFunction In [Enum].GetValues(GetType(PluginDefine.CEnumDefine.EFunction)).Cast(Of PluginDefine.CEnumDefine.EFunction).Distinct()
             Dim config As New CLoadConfig(func)
-            config.DoLoad = (func = PluginDefine.CEnumDefine.EFunction.AddressBook OrElse func = PluginDefine.CEnumDefine.EFunction.Authority)
+            config.DoLoad = (func = PluginDefine.CEnumDefine.EFunction.AddressBook OrElse func = PluginDefine.CEnumDefine.EFunction.Authority OrElse func = PluginDefine.CEnumDefine.EFunction.Authentication)
             dmi.LoadConfigList.Add(config)
         Next
         If localFileName IsNot Nothing Then
@@ -240,7 +241,7 @@ Public Class Plugin173Tests
     End Sub
 
     <Fact>
-    Public Sub TracksOfAnOldDeviceAreAddedToTheAccountTracks()
+    Public Sub TracksOfAnOldDeviceAreAddedToTheAccountTracksAndWritten()
         ' The old device's track export (TERRA's, two heading rows): password, name, print limit.
         Dim oldDevices As String = Path.Combine(m_Folder, "old")
         Directory.CreateDirectory(Path.Combine(oldDevices, "127.0.0.1"))
@@ -268,9 +269,13 @@ Public Class Plugin173Tests
             Dim added As CTrackInfo = Assert.Single(view.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo), Function(t) t.EditFlag = CEnumDefine.EEditFlag.Appended)
             Assert.Equal("Sales team", added.TrackSetting.TrackName)
             Assert.Contains(Find(Of ListView)(trackView, "lstTrack").Items.Cast(Of ListViewItem), Function(i) i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Any(Function(c) c.Text = "Sales team"))
+            Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
         Finally
             Environment.SetEnvironmentVariable("PSA_OLDDEVICE_DIR", Nothing)
         End Try
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Contains("Sales team", reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Where(Function(t) t.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(t) t.TrackSetting.TrackName))
     End Sub
 
     <Fact>
