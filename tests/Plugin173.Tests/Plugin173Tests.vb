@@ -140,7 +140,7 @@ Public Class Plugin173Tests
     End Function
 
     <Fact>
-    Public Sub FirstLoadShowsTheAddressBookUsersAndTracks()
+    Public Sub FirstLoadShowsTheAddressBookWithItsAddressesUsersAndTracks()
         Dim view As FDeviceView = Open(NewPlugin())
 
         Assert.Equal({"Sales", "Support", "Accounts"}, Registered(view.TargetDevice.DeviceData.Address.AbbrCollection))
@@ -149,6 +149,7 @@ Public Class Plugin173Tests
 
         Dim abbrView As Form = ShowFunction(view, CiOpPh20PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
         Assert.Equal({"Sales", "Support", "Accounts"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
+        Assert.Equal({"sales@example.com", "support@example.com", "accounts@example.com"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(4).Text))
     End Sub
 
     <Fact>
