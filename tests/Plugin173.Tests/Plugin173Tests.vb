@@ -177,13 +177,14 @@ Public Class Plugin173Tests
     End Sub
 
     <Fact>
-    Public Sub EntryEditedInTheWindowAndWrittenIsOnTheDeviceWhenOpenedAgain()
+    Public Sub EntryEditedInTheWindowShowsItsStatusAndWrittenIsOnTheDeviceWhenOpenedAgain()
         Dim view As FDeviceView = Open(NewPlugin())
         Dim abbrView As Form = ShowFunction(view, CiOpPh20PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
         Dim list As ListView = Find(Of ListView)(abbrView, "lstAbbr")
         list.Items(1).Selected = True
         Assert.Equal({"FSingleEdit"}, Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(),
                                                 Sub(dialog) Find(Of TextBox)(dialog, "txtName").Text = "Service desk"))
+        Assert.Equal({"", "Update", ""}, list.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(0).Text))
         Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
 
         Dim reopened As FDeviceView = Open(NewPlugin())

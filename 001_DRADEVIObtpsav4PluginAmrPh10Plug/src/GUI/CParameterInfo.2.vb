@@ -71,8 +71,8 @@ Namespace GUI
             myEditModeString(0) = CResource.GetResource("EditMode_Add", "", "")
             ' The order of these assignments fixes each label's index, and the labels are looked
             ' up by position.
-            myEditModeString(1) = CResource.GetResource("EditMode_Delete", "", "")
-            myEditModeString(2) = CResource.GetResource("EditMode_Update", "", "")
+            myEditModeString(1) = CResource.GetResource("EditMode_Update", "", "")
+            myEditModeString(2) = CResource.GetResource("EditMode_Delete", "", "")
             myEditModeString(3) = CResource.GetResource("EditMode_Unregistered", "", "")
             myEditModeString(4) = CResource.GetResource("EditMode_Registered", "", "")
             myEditModeString(5) = CResource.GetResource("EditMode_Error", "", "")

@@ -79,9 +79,9 @@ Namespace GUI
             ' 編集モード
             myEditModeString(0) = GetResource("EditMode_Add", "", "")
             ' The index is the edit mode number, and index 0 is Add. The error and edited marks
-            ' further down reuse the text at 5 and 2.
-            myEditModeString(1) = GetResource("EditMode_Delete", "", "")
-            myEditModeString(2) = GetResource("EditMode_Update", "", "")
+            ' further down reuse the text at 5 and 1.
+            myEditModeString(1) = GetResource("EditMode_Update", "", "")
+            myEditModeString(2) = GetResource("EditMode_Delete", "", "")
             myEditModeString(3) = GetResource("EditMode_Unregistered", "", "")
             myEditModeString(4) = GetResource("EditMode_Registered", "", "")
             myEditModeString(5) = GetResource("EditMode_Error", "", "")
@@ -195,7 +195,7 @@ Namespace GUI
             myNonStop = GetResource("NonStop", "", "")
             myConnectEnabled = GetResource("ConnectEnabled", "", "")
             myConnectDisabled = GetResource("ConnectDisabled", "", "")
-            ' These read the same keys as myEditModeString(5) and myEditModeString(2), so the
+            ' These read the same keys as myEditModeString(5) and myEditModeString(1), so the
             ' error and edited marks show the same text as those edit states. Change both places
             ' together.
             myErrorResource = GetResource("EditMode_Error", "", "")

@@ -50,9 +50,9 @@ Namespace GUI
             ' The edit mode labels are positional. Code that reads them by number depends on this
             ' order, so insert new states at the end.
             myEditModeString(1) =
-                CResource.GetResource("EditMode_Delete", "", "")
-            myEditModeString(2) =
                 CResource.GetResource("EditMode_Update", "", "")
+            myEditModeString(2) =
+                CResource.GetResource("EditMode_Delete", "", "")
             myEditModeString(3) =
                 CResource.GetResource("EditMode_Unregistered", "", "")
             myEditModeString(4) =
@@ -200,7 +200,7 @@ Namespace GUI
             ' エラー・編集状態文字列
             myErrorResource = CResource.GetResource("EditMode_Error", "", "")
             ' These reuse the EditMode_Error and EditMode_Update resources that also fill
-            ' myEditModeString(5) and myEditModeString(2). The node markers therefore show the
+            ' myEditModeString(5) and myEditModeString(1). The node markers therefore show the
             ' same text as the edit state labels, and changing either resource changes both.
             myEditedResource = CResource.GetResource("EditMode_Update", "", "")
 

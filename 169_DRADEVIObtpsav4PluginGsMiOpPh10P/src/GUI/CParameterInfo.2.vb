@@ -54,8 +54,8 @@ Namespace GUI
 
 			'追加・更新時 FlagEditModeの文字列定義
 			myEditModeString(0) = CResource.GetResource("EditMode_Add", "", "")
-			myEditModeString(1) = CResource.GetResource("EditMode_Delete", "", "")
-			myEditModeString(2) = CResource.GetResource("EditMode_Update", "", "")
+			myEditModeString(1) = CResource.GetResource("EditMode_Update", "", "")
+			myEditModeString(2) = CResource.GetResource("EditMode_Delete", "", "")
 			myEditModeString(3) = CResource.GetResource("EditMode_Unregistered", "", "")
 			myEditModeString(4) = CResource.GetResource("EditMode_Registered", "", "")
 			myEditModeString(5) = CResource.GetResource("EditMode_Error", "", "")

@@ -66,8 +66,8 @@ Namespace GUI
             ' relies on the order Add, Delete, Update, Unregistered, Registered, Error, Duplicate,
             ' so new states go at the end.
             Me.myEditModeString(0) = Library.CResource.GetResource("EditMode_Add", "", "")
-            Me.myEditModeString(1) = Library.CResource.GetResource("EditMode_Delete", "", "")
-            Me.myEditModeString(2) = Library.CResource.GetResource("EditMode_Update", "", "")
+            Me.myEditModeString(1) = Library.CResource.GetResource("EditMode_Update", "", "")
+            Me.myEditModeString(2) = Library.CResource.GetResource("EditMode_Delete", "", "")
             Me.myEditModeString(3) = Library.CResource.GetResource("EditMode_Unregistered", "", "")
             Me.myEditModeString(4) = Library.CResource.GetResource("EditMode_Registered", "", "")
             Me.myEditModeString(5) = Library.CResource.GetResource("EditMode_Error", "", "")
@@ -178,7 +178,7 @@ Namespace GUI
             Me.myNonStop = Library.CResource.GetResource("NonStop", "", "")
             Me.myConnectEnabled = Library.CResource.GetResource("ConnectEnabled", "", "")
             Me.myConnectDisabled = Library.CResource.GetResource("ConnectDisabled", "", "")
-            ' These two read the same keys as myEditModeString(5) and myEditModeString(2), so they
+            ' These two read the same keys as myEditModeString(5) and myEditModeString(1), so they
             ' always hold the same text. Changing either resource key changes both places.
             Me.myErrorResource = Library.CResource.GetResource("EditMode_Error", "", "")
             Me.myEditedResource = Library.CResource.GetResource("EditMode_Update", "", "")

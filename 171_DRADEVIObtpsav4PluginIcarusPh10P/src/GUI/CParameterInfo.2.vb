@@ -45,8 +45,8 @@ Namespace GUI
       Call CreateParameter()
 
       myEditModeString(0) = Library.CResource.GetResource("EditMode_Add", "", "")
-      myEditModeString(1) = Library.CResource.GetResource("EditMode_Delete", "", "")
-      myEditModeString(2) = Library.CResource.GetResource("EditMode_Update", "", "")
+      myEditModeString(1) = Library.CResource.GetResource("EditMode_Update", "", "")
+      myEditModeString(2) = Library.CResource.GetResource("EditMode_Delete", "", "")
       myEditModeString(3) = Library.CResource.GetResource("EditMode_Unregistered", "", "")
       myEditModeString(4) = Library.CResource.GetResource("EditMode_Registered", "", "")
       myEditModeString(5) = Library.CResource.GetResource("EditMode_Error", "", "")
@@ -146,7 +146,7 @@ Namespace GUI
       myNonStop = Library.CResource.GetResource("NonStop", "", "")
       myConnectEnabled = Library.CResource.GetResource("ConnectEnabled", "", "")
       myConnectDisabled = Library.CResource.GetResource("ConnectDisabled", "", "")
-      ' These load the same keys as myEditModeString(5) and myEditModeString(2). If one key is
+      ' These load the same keys as myEditModeString(5) and myEditModeString(1). If one key is
       ' renamed, the other must follow or the texts will differ.
       myErrorResource = Library.CResource.GetResource("EditMode_Error", "", "")
       myEditedResource = Library.CResource.GetResource("EditMode_Update", "", "")

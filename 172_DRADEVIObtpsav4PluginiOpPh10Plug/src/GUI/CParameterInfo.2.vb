@@ -72,8 +72,8 @@ Namespace GUI
 
             '文字系リソースの読み込み
             myEditModeString(0) = CResource.GetResource("EditMode_Add")
-            myEditModeString(1) = CResource.GetResource("EditMode_Delete")
-            myEditModeString(2) = CResource.GetResource("EditMode_Update")
+            myEditModeString(1) = CResource.GetResource("EditMode_Update")
+            myEditModeString(2) = CResource.GetResource("EditMode_Delete")
             myEditModeString(3) = CResource.GetResource("EditMode_Unregistered")
             myEditModeString(4) = CResource.GetResource("EditMode_Registered")
             myEditModeString(5) = CResource.GetResource("EditMode_Error")
@@ -166,7 +166,7 @@ Namespace GUI
             ' This is the same resource key as myEditModeString(5). Both texts come from
             ' "EditMode_Error", so they always match.
             myErrorResource = CResource.GetResource("EditMode_Error")
-            ' This is the same resource key as myEditModeString(2), "EditMode_Update".
+            ' This is the same resource key as myEditModeString(1), "EditMode_Update".
             myEditedResource = CResource.GetResource("EditMode_Update")
 
             myDoUseMessage = CResource.GetResource("DoUse")

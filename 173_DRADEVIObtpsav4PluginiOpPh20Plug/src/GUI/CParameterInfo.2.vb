@@ -29,8 +29,8 @@ Namespace GUI
             ' text every later index yields, so keep positions stable and add new entries at the
             ' end.
             myEditModeString(0) = CResource.GetResource("EditMode_Add", "", "")
-            myEditModeString(1) = CResource.GetResource("EditMode_Delete", "", "")
-            myEditModeString(2) = CResource.GetResource("EditMode_Update", "", "")
+            myEditModeString(1) = CResource.GetResource("EditMode_Update", "", "")
+            myEditModeString(2) = CResource.GetResource("EditMode_Delete", "", "")
             myEditModeString(3) = CResource.GetResource("EditMode_Unregistered", "", "")
             myEditModeString(4) = CResource.GetResource("EditMode_Registered", "", "")
             myEditModeString(5) = CResource.GetResource("EditMode_Error", "", "")
@@ -130,7 +130,7 @@ Namespace GUI
 
             '管理用
             myErrorResource = CResource.GetResource("EditMode_Error", "", "")
-            ' These use the same keys as myEditModeString(5) and myEditModeString(2). The error
+            ' These use the same keys as myEditModeString(5) and myEditModeString(1). The error
             ' and edited markers therefore always show the same text as those two edit states.
             myEditedResource = CResource.GetResource("EditMode_Update", "", "")
 

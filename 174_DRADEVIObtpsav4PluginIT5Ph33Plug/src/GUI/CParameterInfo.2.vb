@@ -45,12 +45,12 @@ Namespace GUI
             ' call.
             CreateParameter()
 
-            ' The slot order is the lookup order for edit modes. Slot 5 is Error and slot 2 is
+            ' The slot order is the lookup order for edit modes. Slot 5 is Error and slot 1 is
             ' Update, the same keys that are loaded again into myErrorResource and
             ' myEditedResource further down.
             myEditModeString(0) = Library.CResource.GetResource("EditMode_Add")                         '"Add"
-            myEditModeString(1) = Library.CResource.GetResource("EditMode_Delete")                      '"Delete"
-            myEditModeString(2) = Library.CResource.GetResource("EditMode_Update")                       '"Update"
+            myEditModeString(1) = Library.CResource.GetResource("EditMode_Update")                       '"Update"
+            myEditModeString(2) = Library.CResource.GetResource("EditMode_Delete")                      '"Delete"
             myEditModeString(3) = Library.CResource.GetResource("EditMode_Unregistered")             '"Un-registered"
             myEditModeString(4) = Library.CResource.GetResource("EditMode_Registered")                '"Registered"
             myEditModeString(5) = Library.CResource.GetResource("EditMode_Error")                       '"Error"
@@ -173,7 +173,7 @@ Namespace GUI
             myConnectEnabled = Library.CResource.GetResource("ConnectEnabled")       '"Connect enabled"
             myConnectDisabled = Library.CResource.GetResource("ConnectDisabled")     '"Connect disabled"
 
-            ' These use the same resource keys as myEditModeString(5) and myEditModeString(2). The
+            ' These use the same resource keys as myEditModeString(5) and myEditModeString(1). The
             ' error and edited markers therefore always show the same text as the Error and Update
             ' edit modes.
             myErrorResource = Library.CResource.GetResource("EditMode_Error") '"Error"

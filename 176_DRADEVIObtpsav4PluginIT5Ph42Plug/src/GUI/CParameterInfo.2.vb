@@ -77,8 +77,8 @@ Namespace GUI
 
             '編集モード名の追加
             myEditModeString(0) = CResource.GetResource("EditMode_Add")                             '新規
-            myEditModeString(1) = CResource.GetResource("EditMode_Delete")                          '削除
-            myEditModeString(2) = CResource.GetResource("EditMode_Update")                          '編集済み
+            myEditModeString(1) = CResource.GetResource("EditMode_Update")                          '編集済み
+            myEditModeString(2) = CResource.GetResource("EditMode_Delete")                          '削除
             myEditModeString(3) = CResource.GetResource("EditMode_Unregistered")                    '未登録
             myEditModeString(4) = CResource.GetResource("EditMode_Registered")                      '登録済み
             myEditModeString(5) = CResource.GetResource("EditMode_Error")                           'エラー
@@ -201,7 +201,7 @@ Namespace GUI
             myConnectEnabled = CResource.GetResource("ConnectEnabled")                '"通信可"
             myConnectDisabled = CResource.GetResource("ConnectDisabled")              '"通信不可"
 
-            ' These use the same keys as myEditModeString(5) and myEditModeString(2), so they
+            ' These use the same keys as myEditModeString(5) and myEditModeString(1), so they
             ' always hold the same text as those slots.
             myErrorResource = CResource.GetResource("EditMode_Error")                       '"エラー"
             myEditedResource = CResource.GetResource("EditMode_Update")        '"編集済み"
