@@ -86,6 +86,9 @@ Public Class BulkConfigFileSettingTests
         Using driver As New WizardDriver With {.FilePath = filePath, .Password = "file-pass"}
             Assert.True(wizard.Execute(), String.Join(",", driver.Pages))
             Assert.Equal({"SelectConfigFilePanel", "SelectSourceDevicePanel", "WriteConfigDataResult"}, driver.Pages)
+            ' the file dialog's filter, text and pattern in turn, shows the settings file
+            Dim filter As String() = driver.Filters.Single().Split("|"c)
+            Assert.True(filter.Length Mod 2 = 0 AndAlso Path.GetFileName(filePath) Like filter(1), driver.Filters.Single())
         End Using
 
         Assert.Equal({"stand-in 0:0", "stand-in 1:0"}, reports.OrderBy(Function(r) r))

@@ -23,6 +23,8 @@ Friend Class WizardDriver
     Public ReadOnly Pages As New List(Of String)
     ''' <summary>The rows of the result lists the wizard showed.</summary>
     Public ReadOnly Results As New List(Of String)
+    ''' <summary>The filters of the file dialogs the wizard opened.</summary>
+    Public ReadOnly Filters As New List(Of String)
 
     Public Sub New()
         AddHandler m_Timer.Tick, AddressOf Answer
@@ -54,6 +56,7 @@ Friend Class WizardDriver
         Dim owner As FieldInfo = dialog.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)
         If owner IsNot Nothing AndAlso TypeOf owner.GetValue(dialog) Is FileDialog Then
             If Not m_Done.Add(dialog) Then Return
+            Filters.Add(CType(owner.GetValue(dialog), FileDialog).Filter)
             For Each box As Control In dialog.Controls
                 If box.GetType() Is GetType(ComboBox) AndAlso CType(box, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then box.Text = FilePath
             Next
