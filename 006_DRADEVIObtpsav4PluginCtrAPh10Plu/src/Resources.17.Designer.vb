@@ -8,7 +8,6 @@ Namespace My.Resources
     '''</summary>
     Friend Module Resources
 
-        Private resourceCulture As Global.System.Globalization.CultureInfo
 
         Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrAPh10Plugin_GUI_Main_FDeviceView_MenuItem_1_14_4() As String
             Get

@@ -7,7 +7,6 @@ Namespace My.Resources
     
     Friend Module Resources
         
-        Private resourceCulture As Global.System.Globalization.CultureInfo
         
         Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrAPh10Plugin_GUI_Setting_Authentication_User_FEdit_tbFuncLimit_tabReference_ctlRefer_lblReferLevel_Acs() As String
             Get
