@@ -227,6 +227,33 @@ Public Class AuthRestoreProgressPanel
     End Sub
 
     ''' <summary>
+    ''' 開始タイマー：通信処理をバックグラウンドで開始する
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <remarks>
+    ''' The first tick stops the start timer and starts the sequence once, on its own thread,
+    ''' with its progress, pause and end events joined; the progress timer then follows the
+    ''' thread every 100 ms (the bar's 3000 units at 10 a tick take about 30 seconds).
+    ''' </remarks>
+    Private Sub startTimer(ByVal sender As Object)
+        Me.m_StartTimer.Change(Timeout.Infinite, Timeout.Infinite)
+        If Me.myThread IsNot Nothing Then Return
+
+        AddHandler Me.ComExecutable.NextProgress, AddressOf Me.onNextProgress
+        AddHandler Me.ComExecutable.PauseProgress, AddressOf Me.OnPauseProgress
+        AddHandler Me.ComExecutable.TakEnd, AddressOf Me.taskEnd
+
+        Me.myThread = New Thread(AddressOf Me.ComExecutable.Execute)
+        If Me.culture IsNot Nothing Then
+            Me.myThread.CurrentCulture = Me.culture
+            Me.myThread.CurrentUICulture = Me.culture
+        End If
+        Me.myThread.Start()
+
+        Me.m_ProgressTimer = New System.Threading.Timer(AddressOf Me.progressByTimer, Nothing, 100, 100)
+    End Sub
+
+    ''' <summary>
     ''' タイマーによるプログレスの更新
     ''' </summary>
     ''' <param name="sender"></param>

@@ -91,6 +91,17 @@ Public Class AuthRestoreStartPanel
         End With
     End Sub
 
+    ''' <summary>
+    ''' (rdo)DataSet -> AuthRestoreSetting
+    ''' </summary>
+    ''' <remarks></remarks>
+    Private Sub dataSetToRestoreSetting()
+        With Me.m_AuthRestoreSetting
+            .CanRestoreAuthCounter = Me.rdoBackup.Checked
+            .CanRestoreReferLicence = Me.rdoDoRestore.Checked
+        End With
+    End Sub
+
 #End Region
 
 #Region "IControlConfig メンバ"
@@ -170,4 +181,27 @@ Public Class AuthRestoreStartPanel
         Return messageBuilder.ToString
 
     End Function
+
+    ''' <summary>
+    ''' 表示時：警告メッセージの表示
+    ''' </summary>
+    Private Sub AuthRestoreStartPanel_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+        Me.txtDescription.Text = Me.GetMessage()
+    End Sub
+
+    ''' <summary>
+    ''' 参照許可の選択変更：選択を設定に反映し、警告メッセージを更新する
+    ''' </summary>
+    Private Sub rdoDoRestore_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        Me.dataSetToRestoreSetting()
+        Me.txtDescription.Text = Me.GetMessage()
+    End Sub
+
+    ''' <summary>
+    ''' 参照許可「しない」のクリック：選択を設定に反映し、警告メッセージを更新する
+    ''' </summary>
+    Private Sub rdoNotRestore_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Me.dataSetToRestoreSetting()
+        Me.txtDescription.Text = Me.GetMessage()
+    End Sub
 End Class
