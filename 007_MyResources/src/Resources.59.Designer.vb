@@ -2,8 +2,6 @@ Namespace My.Resources
 
     Friend Module Resources
 
-        Private resourceCulture As Global.System.Globalization.CultureInfo
-
         '''<summary>
         '''  下部には現在の実装プロファイルにおいて設定の使用がサポートされていないことを示す情報が追加で表示されます。 に類似しているローカライズされた文字列を検索します。
         '''</summary>

@@ -10,8 +10,6 @@ Namespace My.Resources
     '''</summary>
     Friend Module Resources
         
-        Private resourceCulture As Global.System.Globalization.CultureInfo
-        
         '''<summary>
         '''  型 System.String のローカライズされた文字列を検索します。
         '''</summary>

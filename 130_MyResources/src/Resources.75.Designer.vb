@@ -10,8 +10,6 @@ Namespace My.Resources
     '''</summary>
     Friend Module Resources
         
-        Private resourceCulture As Global.System.Globalization.CultureInfo
-        
         Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrSPh10Plugin_GUI_Setting_Address_ProgramKey_Detail_FScanSetting_pnlMain_pnlSetting_ctlOrientation_pnlSetting_rdoLeft_Acs_ToolTip() As String
             Get
                 Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrSPh10Plugin_GUI_Setting_Address_ProgramKey_Detail_" & _

@@ -2,8 +2,6 @@ Namespace My.Resources
 
     Friend Module Resources
 
-        Private resourceCulture As Global.System.Globalization.CultureInfo
-
         Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrSPh10Plugin_GUI_Setting_Authentication_AuthServer_FEditNTLMv2_pnlButtons_lblNecessary() As String
             Get
                 Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrSPh10Plugin_GUI_Setting_Authentication_AuthServer_FEd"& _ 

@@ -9,8 +9,6 @@ Namespace My.Resources
     '''</summary>
     Friend Module Resources
 
-        Private resourceCulture As Global.System.Globalization.CultureInfo
-
         Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_IT5Ph40Plugin_Message_ChangeSendGroup() As String
             Get
                 Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_IT5Ph40Plugin_Message_ChangeSendGroup", resourceCulture)

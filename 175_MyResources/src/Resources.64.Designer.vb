@@ -10,8 +10,6 @@ Namespace My.Resources
     '''</summary>
     Friend Module Resources
         
-        Private resourceCulture As Global.System.Globalization.CultureInfo
-        
         Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_IT5Ph40Plugin_GUI_MdiChild_AdminSetting_Network_MfpNetwereSetting_pnlDetail_grpSetting_ctlPServerNdsTree_lblDetail() As String
             Get
                 Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_IT5Ph40Plugin_GUI_MdiChild_AdminSetting_Network_MfpNetwereSetting" & _ 

@@ -2,8 +2,6 @@ Namespace My.Resources
 
     Friend Module Resources
 
-        Private resourceCulture As Global.System.Globalization.CultureInfo
-
         Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_IT5Ph40Plugin_GUI_MdiChild_AuthSetting_MfpUserSetting_pnlTitle_lblTitleUser_ToolTip() As String
             Get
                 Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_IT5Ph40Plugin_GUI_MdiChild_AuthSetting_MfpUserSettin" & _
