@@ -25,9 +25,9 @@ Namespace Utility
                                   ByVal MessageNamespace As String,
                                   ByRef Scan As Permanent.CScan) As Boolean
 
-            Dim xmlResponseDoc As New Xml.XmlDocument
-            Dim nodSingle As Xml.XmlNode
-            Dim nodList As Xml.XmlNodeList
+            Dim xmlResponseDoc As New System.Xml.XmlDocument
+            Dim nodSingle As System.Xml.XmlNode
+            Dim nodList As System.Xml.XmlNodeList
             Dim tempContentInf As Permanent.Parameter.CContentSetting
             Dim tempSubjectSetting As Permanent.Parameter.CSubjectSetting
             Dim tempSuffixSetting As Permanent.Parameter.CSuffixSetting
@@ -35,7 +35,7 @@ Namespace Utility
             Dim weaLanguage As v4.DataObjectV74.Device.AdminSetting.Permanent.Parameter.CSearchablePdfLanguage
 
             ' Line Feed Code Match Start
-            Dim xmlContentChangeDoc As New Xml.XmlDocument
+            Dim xmlContentChangeDoc As New System.Xml.XmlDocument
             Dim newContent As String
 
             ' Keeps whitespace-only text when each content node is reloaded below. Without it, a
@@ -44,12 +44,12 @@ Namespace Utility
             ' Line Feed Code Match End
 
             xmlResponseDoc.LoadXml(xmlMessage)
-            Dim xmlNs As New Xml.XmlNamespaceManager(xmlResponseDoc.NameTable)
+            Dim xmlNs As New System.Xml.XmlNamespaceManager(xmlResponseDoc.NameTable)
             xmlNs.AddNamespace("m", MessageNamespace)
 
             nodSingle = xmlResponseDoc.SelectSingleNode("//Scan")
 
-            Dim serializer_ As New Xml.Serialization.XmlSerializer(GetType(Permanent.CScan))
+            Dim serializer_ As New System.Xml.Serialization.XmlSerializer(GetType(Permanent.CScan))
             ' A reply without a Scan element leaves nodSingle as Nothing, and this call throws.
             ' Nothing in this method catches it, so the caller sees the exception rather than
             ' False.
@@ -71,7 +71,7 @@ Namespace Utility
                     xmlContentChangeDoc.LoadXml(n.OuterXml)
                     '### SecurityNetwork End ###
 
-                    Dim serializerContentSetting As New Xml.Serialization.XmlSerializer(GetType(Permanent.Parameter.CContentSetting))
+                    Dim serializerContentSetting As New System.Xml.Serialization.XmlSerializer(GetType(Permanent.Parameter.CContentSetting))
                     o = serializerContentSetting.Deserialize(New IO.StringReader(xmlContentChangeDoc.OuterXml))
 
                     ' Line Feed Code Match Start 
@@ -100,7 +100,7 @@ Namespace Utility
                 For Each n As XmlNode In nodList
                     tempSubjectSetting = New Permanent.Parameter.CSubjectSetting
 
-                    Dim serializerSubjectSetting As New Xml.Serialization.XmlSerializer(GetType(Permanent.Parameter.CSubjectSetting))
+                    Dim serializerSubjectSetting As New System.Xml.Serialization.XmlSerializer(GetType(Permanent.Parameter.CSubjectSetting))
                     o = serializerSubjectSetting.Deserialize(New IO.StringReader(n.OuterXml))
 
                     tempSubjectSetting = CType(o, Permanent.Parameter.CSubjectSetting)
@@ -113,7 +113,7 @@ Namespace Utility
                 For Each n As XmlNode In nodList
                     tempPrefixSetting = New Permanent.Parameter.CPrefixSetting
 
-                    Dim serializerPrefixSetting As New Xml.Serialization.XmlSerializer(GetType(Permanent.Parameter.CPrefixSetting))
+                    Dim serializerPrefixSetting As New System.Xml.Serialization.XmlSerializer(GetType(Permanent.Parameter.CPrefixSetting))
                     o = serializerPrefixSetting.Deserialize(New IO.StringReader(n.OuterXml))
 
                     tempPrefixSetting = CType(o, Permanent.Parameter.CPrefixSetting)
@@ -126,7 +126,7 @@ Namespace Utility
                 For Each n As XmlNode In nodList
                     tempSuffixSetting = New Permanent.Parameter.CSuffixSetting
 
-                    Dim serializerSuffixSetting As New Xml.Serialization.XmlSerializer(GetType(Permanent.Parameter.CSuffixSetting))
+                    Dim serializerSuffixSetting As New System.Xml.Serialization.XmlSerializer(GetType(Permanent.Parameter.CSuffixSetting))
                     o = serializerSuffixSetting.Deserialize(New IO.StringReader(n.OuterXml))
 
                     tempSuffixSetting = CType(o, Permanent.Parameter.CSuffixSetting)
@@ -143,7 +143,7 @@ Namespace Utility
                     For Each n As XmlNode In nodList
                         weaLanguage = New Permanent.Parameter.CSearchablePdfLanguage
 
-                        Dim serializerSearchable As New Xml.Serialization.XmlSerializer(GetType(Permanent.Parameter.CSearchablePdfLanguage))
+                        Dim serializerSearchable As New System.Xml.Serialization.XmlSerializer(GetType(Permanent.Parameter.CSearchablePdfLanguage))
                         o = serializerSearchable.Deserialize(New IO.StringReader(n.OuterXml))
 
                         weaLanguage = CType(o, Permanent.Parameter.CSearchablePdfLanguage)
@@ -173,16 +173,16 @@ Namespace Utility
         Public Shared Function SetHeaderFooterInf(ByVal xmlMessage As String, _
           ByVal MessageNamespace As String, _
           ByRef HeaderFooterInf As Permanent.CHeaderFooterInf) As Boolean
-            Dim xmlResponseDoc As New Xml.XmlDocument
-            Dim nodSingle As Xml.XmlNode
-            Dim nodList As Xml.XmlNodeList
+            Dim xmlResponseDoc As New System.Xml.XmlDocument
+            Dim nodSingle As System.Xml.XmlNode
+            Dim nodList As System.Xml.XmlNodeList
             Dim index As Integer = 0
 
 
             ' Parsing happens before the Try, so malformed XML throws to the caller instead of
             ' returning False.
             xmlResponseDoc.LoadXml(xmlMessage)
-            Dim xmlNs As New Xml.XmlNamespaceManager(xmlResponseDoc.NameTable)
+            Dim xmlNs As New System.Xml.XmlNamespaceManager(xmlResponseDoc.NameTable)
             xmlNs.AddNamespace("m", MessageNamespace)
 
             Try
@@ -201,7 +201,7 @@ Namespace Utility
                     '1.4.802.0 fix start--3213 SLC HFcellNum support
                     Dim res As Object
                     Dim stamp_t As New Permanent.Parameter.CHeaderFooterStamp
-                    Dim serializerHFStamp As New Xml.Serialization.XmlSerializer(GetType(Permanent.Parameter.CHeaderFooterStamp))
+                    Dim serializerHFStamp As New System.Xml.Serialization.XmlSerializer(GetType(Permanent.Parameter.CHeaderFooterStamp))
                     res = serializerHFStamp.Deserialize(New IO.StringReader(nodSingle.OuterXml))
 
                     If Not (res Is Nothing) Then
@@ -235,11 +235,11 @@ Namespace Utility
             ByVal MessageNamespace As String, _
             ByRef networkFax As Permanent.CNetworkFaxPermanentInf, _
              ByVal bIsEagleDevice As Boolean) As Boolean
-            Dim xmlResponseDoc As New Xml.XmlDocument
-            Dim nodSingle As Xml.XmlNode
+            Dim xmlResponseDoc As New System.Xml.XmlDocument
+            Dim nodSingle As System.Xml.XmlNode
 
             xmlResponseDoc.LoadXml(xmlMessage)
-            Dim xmlNs As New Xml.XmlNamespaceManager(xmlResponseDoc.NameTable)
+            Dim xmlNs As New System.Xml.XmlNamespaceManager(xmlResponseDoc.NameTable)
             xmlNs.AddNamespace("m", MessageNamespace)
 
             nodSingle = xmlResponseDoc.SelectSingleNode("//NetworkFax/NetworkFaxSetting")
@@ -349,17 +349,17 @@ Namespace Utility
         Public Shared Function SetIFax(ByVal xmlMessage As String, _
             ByVal MessageNamespace As String, _
             ByRef ifax As Permanent.CPermanentIfax) As Boolean
-            Dim xmlResponseDoc As New Xml.XmlDocument
-            Dim nodSingle As Xml.XmlNode
+            Dim xmlResponseDoc As New System.Xml.XmlDocument
+            Dim nodSingle As System.Xml.XmlNode
 
             xmlResponseDoc.LoadXml(xmlMessage)
-            Dim xmlNs As New Xml.XmlNamespaceManager(xmlResponseDoc.NameTable)
+            Dim xmlNs As New System.Xml.XmlNamespaceManager(xmlResponseDoc.NameTable)
             xmlNs.AddNamespace("m", MessageNamespace)
 
 
             nodSingle = xmlResponseDoc.SelectSingleNode("//Ifax")
 
-            Dim serializer_ As New Xml.Serialization.XmlSerializer(GetType(Permanent.CPermanentIfax))
+            Dim serializer_ As New System.Xml.Serialization.XmlSerializer(GetType(Permanent.CPermanentIfax))
             ' A reply without an Ifax element leaves nodSingle as Nothing, and this call throws to
             ' the caller. On success ifax is replaced as a whole.
             Dim o1 As Object = serializer_.Deserialize(New IO.StringReader(nodSingle.OuterXml))
@@ -384,13 +384,13 @@ Namespace Utility
             ByVal MessageNamespace As String, _
             ByRef UserInfoCollection As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CUserInfoCollection) As Integer
             '* パラメータ作成
-            Dim xmlResponseDoc As New Xml.XmlDocument
-            Dim nodList As Xml.XmlNodeList
+            Dim xmlResponseDoc As New System.Xml.XmlDocument
+            Dim nodList As System.Xml.XmlNodeList
             Dim userInfo As v4.DataObjectV74.Device.UserAuth.CUserInfo
 
             '* XmlDocumentに結果を格納
             xmlResponseDoc.LoadXml(xmlMessage)
-            Dim xmlNs As New Xml.XmlNamespaceManager(xmlResponseDoc.NameTable)
+            Dim xmlNs As New System.Xml.XmlNamespaceManager(xmlResponseDoc.NameTable)
             xmlNs.AddNamespace("m", MessageNamespace)
 
             ' The null check comes after parsing, so malformed XML throws even when there is no
@@ -437,13 +437,13 @@ Namespace Utility
             ByRef UserInfoCollection As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CUserInfoCollection, _
           ByVal sBioType As String) As Integer
             '* パラメータ作成
-            Dim xmlResponseDoc As New Xml.XmlDocument
-            Dim nodList As Xml.XmlNodeList
+            Dim xmlResponseDoc As New System.Xml.XmlDocument
+            Dim nodList As System.Xml.XmlNodeList
             Dim userInfo As v4.DataObjectV74.Device.UserAuth.CUserInfo
 
             '* XmlDocumentに結果を格納
             xmlResponseDoc.LoadXml(xmlMessage)
-            Dim xmlNs As New Xml.XmlNamespaceManager(xmlResponseDoc.NameTable)
+            Dim xmlNs As New System.Xml.XmlNamespaceManager(xmlResponseDoc.NameTable)
             xmlNs.AddNamespace("m", MessageNamespace)
             If UserInfoCollection Is Nothing Then
                 Return 0
@@ -500,8 +500,8 @@ Namespace Utility
                 nodList = xmlResponseDoc.SelectNodes("//AuthUserData")
 
                 For Each nod As XmlNode In nodList
-                    Dim xmlDoc As Xml.XmlDocument
-                    xmlDoc = New Xml.XmlDocument
+                    Dim xmlDoc As System.Xml.XmlDocument
+                    xmlDoc = New System.Xml.XmlDocument
                     ' Each user's node is reloaded into its own document so that the "//" paths
                     ' below search only that user's data. Run against the whole reply, "//AuthNo"
                     ' would always find the first user's number.
@@ -581,13 +581,13 @@ Namespace Utility
             ByVal MessageNamespace As String, _
             ByRef outAuthSetting As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CAuthSetting) As Boolean
             '* パラメータ作成
-            Dim xmlResponseDoc As New Xml.XmlDocument
-            Dim nodSingle As Xml.XmlNode
+            Dim xmlResponseDoc As New System.Xml.XmlDocument
+            Dim nodSingle As System.Xml.XmlNode
             Dim userInfo As v4.DataObjectV74.Device.UserAuth.CUserInfo
 
             '* XmlDocumentに結果を格納
             xmlResponseDoc.LoadXml(xmlMessage)
-            Dim xmlNs As New Xml.XmlNamespaceManager(xmlResponseDoc.NameTable)
+            Dim xmlNs As New System.Xml.XmlNamespaceManager(xmlResponseDoc.NameTable)
             xmlNs.AddNamespace("m", MessageNamespace)
 
             If outAuthSetting Is Nothing Then

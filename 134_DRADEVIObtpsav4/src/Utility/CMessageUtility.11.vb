@@ -49,25 +49,25 @@ Partial Public Class CMessageUtility
         ' Byte count read from the file for each auth type. Example: Biometrics is 47 * 8 = 376
         ' bytes, and FeliCa is 8.
         Select Case userInfo.UserAuthData.AuthDataType
-            Case CUserAuthData.AuthDataTypeEnum.Biometrics
+            Case CUserAuthData.AuthDataTypeEnum.Biometric
                 DataSize = 47 * 8
-            Case CUserAuthData.AuthDataTypeEnum.CategoryFeliCa
+            Case CUserAuthData.AuthDataTypeEnum.Felica
                 DataSize = 1 * 8
-            Case CUserAuthData.AuthDataTypeEnum.CategoryMifare
+            Case CUserAuthData.AuthDataTypeEnum.Mifare
                 DataSize = 4
-            Case CUserAuthData.AuthDataTypeEnum.CategoryFcfGeneric
+            Case CUserAuthData.AuthDataTypeEnum.FcfGeneral
                 DataSize = 34 * 8
-            Case CUserAuthData.AuthDataTypeEnum.CategoryFcfCampus
+            Case CUserAuthData.AuthDataTypeEnum.FcfCampus
                 DataSize = 34 * 8
-            Case CUserAuthData.AuthDataTypeEnum.CategorySsfc
+            Case CUserAuthData.AuthDataTypeEnum.Ssfc
                 DataSize = 34 * 8
-            Case CUserAuthData.AuthDataTypeEnum.CategoryLegicPid
+            Case CUserAuthData.AuthDataTypeEnum.LegicPid
                 DataSize = 2 * 8
-            Case CUserAuthData.AuthDataTypeEnum.CategoryMifarePid
+            Case CUserAuthData.AuthDataTypeEnum.MifarePid
                 DataSize = 2 * 8
-            Case CUserAuthData.AuthDataTypeEnum.IcCard
+            Case CUserAuthData.AuthDataTypeEnum.ExtraCardType
                 DataSize = Integer.MaxValue
-            Case CUserAuthData.AuthDataTypeEnum.CategoryAndroid
+            Case CUserAuthData.AuthDataTypeEnum.Android
                 DataSize = 2 * 8
         End Select
 
@@ -88,23 +88,23 @@ Partial Public Class CMessageUtility
             End If
             ' Copies AuthData into the field for its type. IcCard only gets AuthData.
             Select Case userInfo.UserAuthData.AuthDataType
-                Case CUserAuthData.AuthDataTypeEnum.Biometrics
+                Case CUserAuthData.AuthDataTypeEnum.Biometric
                     userInfo.UserAuthData.AuthDataBio = userInfo.UserAuthData.AuthData
-                Case CUserAuthData.AuthDataTypeEnum.CategoryFeliCa
+                Case CUserAuthData.AuthDataTypeEnum.Felica
                     userInfo.UserAuthData.AuthDataFelica = userInfo.UserAuthData.AuthData
-                Case CUserAuthData.AuthDataTypeEnum.CategoryMifare
+                Case CUserAuthData.AuthDataTypeEnum.Mifare
                     userInfo.UserAuthData.AuthDataMifare = userInfo.UserAuthData.AuthData
-                Case CUserAuthData.AuthDataTypeEnum.CategoryFcfGeneric
+                Case CUserAuthData.AuthDataTypeEnum.FcfGeneral
                     userInfo.UserAuthData.AuthDataFcfGeneric = userInfo.UserAuthData.AuthData
-                Case CUserAuthData.AuthDataTypeEnum.CategoryFcfCampus
+                Case CUserAuthData.AuthDataTypeEnum.FcfCampus
                     userInfo.UserAuthData.AuthDataFcfCampus = userInfo.UserAuthData.AuthData
-                Case CUserAuthData.AuthDataTypeEnum.CategorySsfc
+                Case CUserAuthData.AuthDataTypeEnum.Ssfc
                     userInfo.UserAuthData.AuthDataSsfc = userInfo.UserAuthData.AuthData
-                Case CUserAuthData.AuthDataTypeEnum.CategoryLegicPid
+                Case CUserAuthData.AuthDataTypeEnum.LegicPid
                     userInfo.UserAuthData.AuthDataLegicPid = userInfo.UserAuthData.AuthData
-                Case CUserAuthData.AuthDataTypeEnum.CategoryMifarePid
+                Case CUserAuthData.AuthDataTypeEnum.MifarePid
                     userInfo.UserAuthData.AuthDataMifarePid = userInfo.UserAuthData.AuthData
-                Case CUserAuthData.AuthDataTypeEnum.CategoryAndroid
+                Case CUserAuthData.AuthDataTypeEnum.Android
                     userInfo.UserAuthData.AuthDataAndroid = userInfo.UserAuthData.AuthData
             End Select
             Exit Try
@@ -264,7 +264,7 @@ Partial Public Class CMessageUtility
 
             abbr.SendConfiguration.AddressInfo.PhotoSize = RW_Size.ToString()
             ' Marks the photo as changed so that it is sent.
-            abbr.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.EditFlagExecute
+            abbr.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.Modified
         Catch ex As Exception
 
         Finally
@@ -370,10 +370,10 @@ Partial Public Class CMessageUtility
                 If xmlDoc2.SelectSingleNode("//Name/text()") IsNot Nothing Then
                     oProgramPageName.Name = xmlDoc2.SelectSingleNode("//Name/text()").Value
                     oProgramPageName.IsEntry = True
-                    oProgramPageName.EditFlag = CEnumDefine.EEditFlag.EditFlagExecute
+                    oProgramPageName.EditFlag = CEnumDefine.EEditFlag.Modified
                 Else
                     oProgramPageName.Name = ""
-                    oProgramPageName.EditFlag = CEnumDefine.EEditFlag.EditFlagDelete
+                    oProgramPageName.EditFlag = CEnumDefine.EEditFlag.Deleted
                 End If
                 ProgramPageNameInf.ProgramPageNameList.Add(oProgramPageName)
                 idx += 1
@@ -508,11 +508,11 @@ Partial Public Class CMessageUtility
             ' Example: Add, Delete, NoAction gives IDs 1 and 2. Add records are written with True,
             ' and NoAction records with False.
             For Each oTrackInfo As CTrackInfo In oTrackInfoCollection
-                If oTrackInfo.EditFlag = CEnumDefine.EEditFlag.EditFlagAdd Then
+                If oTrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     sw.WriteLine(normalizedForPackageData(oTrackInfo.GetPackageDataRecord(True)))
                     intIDCount += 1
                     htIDTable.Item(intIDCount) = oTrackInfo.TrackSetting.TrackName
-                ElseIf oTrackInfo.EditFlag = CEnumDefine.EEditFlag.EditFlagNoAction Then
+                ElseIf oTrackInfo.EditFlag = CEnumDefine.EEditFlag.Registered Then
                     sw.WriteLine(normalizedForPackageData(oTrackInfo.GetPackageDataRecord(False)))
                     intIDCount += 1
                     htIDTable.Item(intIDCount) = oTrackInfo.TrackSetting.TrackName
@@ -572,7 +572,7 @@ Partial Public Class CMessageUtility
             ' is numbered, so new users cannot claim those numbers. A non-numeric AuthNo is not
             ' registered.
             For Each oUserInfo As CUserInfo In oUserInfoCollection
-                If oUserInfo.EditFlag = CEnumDefine.EEditFlag.EditFlagNoAction Then
+                If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Registered Then
                     If Integer.TryParse(oUserInfo.AuthUserSetting.AuthNo, intIDCount) = True Then
                         htIDTable.Item(intIDCount) = oUserInfo.AuthUserSetting.UserName
                     End If
@@ -583,7 +583,7 @@ Partial Public Class CMessageUtility
             ' the user takes the lowest free number from 1 to 1000. Example: existing users 1 and
             ' 3, then new users asking for none, 3 and 7 get 2, 4 and 7.
             For Each oUserInfo As CUserInfo In oUserInfoCollection
-                If oUserInfo.EditFlag = CEnumDefine.EEditFlag.EditFlagAdd Then
+                If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     ' No usable AuthNo (non-numeric, zero or negative). The record is written with
                     ' True, and the user gets the lowest free slot.
                     tempKeyNumber = -1
@@ -620,7 +620,7 @@ Partial Public Class CMessageUtility
                         End If
                     End If
                     htIDTable.Item(intIDCount) = oUserInfo.AuthUserSetting.UserName
-                ElseIf oUserInfo.EditFlag = CEnumDefine.EEditFlag.EditFlagNoAction Then
+                ElseIf oUserInfo.EditFlag = CEnumDefine.EEditFlag.Registered Then
                     ' Existing users are written here in collection order, mixed with the new
                     ' ones. Their IDs were already set in the first pass.
                     sw.WriteLine(normalizedForPackageData(oUserInfo.GetPackageDataRecord(False, False)))

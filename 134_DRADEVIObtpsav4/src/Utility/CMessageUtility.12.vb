@@ -32,7 +32,7 @@ Partial Public Class CMessageUtility
         ' Any auth type other than BioAuth is written with the "CardAuth" label, and the label
         ' goes into every record of this file.
         Dim device As String = "CardAuth"
-        If deviceAuthType = DataObjectV74.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BioAuth Then
+        If deviceAuthType = DataObjectV74.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
             device = "BiometricAuth"
         End If
 
@@ -65,8 +65,8 @@ Partial Public Class CMessageUtility
             '■■■■■データ出力■■■■■
             For Each documentInfo As DataObjectV74.Device.UserAuth.CUserInfo In oUserInfoCollection
                 'レコードの作成
-                If (documentInfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit OrElse
-                     documentInfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Remain) Then
+                If (documentInfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended OrElse
+                     documentInfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified) Then
                     '認証データのチェック
                     If documentInfo.HasAuthData(deviceAuthType, sBioType) Then
                         ' Running numbers start at 1 and follow write order, so key n names the
@@ -77,8 +77,8 @@ Partial Public Class CMessageUtility
                         iCount = iCount + 1
                         htIDTable.Item(iCount) = documentInfo.AuthUserSetting.UserName
 
-                    ElseIf deviceCardType2 <> DataObjectV74.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BioAuth AndAlso
-                        deviceCardType2 <> DataObjectV74.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LookupBio_ThirdParty Then
+                    ElseIf deviceCardType2 <> DataObjectV74.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric AndAlso
+                        deviceCardType2 <> DataObjectV74.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                         '生体認証以外の場合
                         If documentInfo.HasAuthData(deviceCardType2, "") Then
                             ' Reached only when the user has no data for the primary type. The
@@ -330,8 +330,8 @@ Partial Public Class CMessageUtility
             For Each oAddressInfo In oAbbrCollection
                 ' Only Edit and Remain records are written. Any other flag, Add included, is left
                 ' out and takes no running number.
-                If (oAddressInfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit OrElse
-                    oAddressInfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Remain) Then
+                If (oAddressInfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended OrElse
+                    oAddressInfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified) Then
                     'レコードの作成
                     If oAddressInfo.SendConfiguration.AddressInfo.ImageType = "Photo" Then
                         ' Clears the value on the caller's object itself, so it stays cleared
@@ -408,8 +408,8 @@ Partial Public Class CMessageUtility
 
             '■■■■■データ出力■■■■■
             For Each oAddressInfo In oGroupAbbrCollection
-                If (oAddressInfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit OrElse
-                    oAddressInfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Remain) Then
+                If (oAddressInfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended OrElse
+                    oAddressInfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified) Then
                     'レコードの作成
                     sw.WriteLine(normalizedForPackageData(oAddressInfo.GetPackageDataRecord(False)))
                     '保存レコードを追加
@@ -483,8 +483,8 @@ Partial Public Class CMessageUtility
             '   他の機能にも振り分け可能だが、現状でそれらのグループキーの定義がないため、グループはSend
             '■■■■■データ出力■■■■■
             For Each oAddressInfo In oProgramKeyCollection
-                If (oAddressInfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit OrElse
-                    oAddressInfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Remain) Then
+                If (oAddressInfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended OrElse
+                    oAddressInfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified) Then
                     ' Overwrites SendGroup on the caller's objects, so the change persists after
                     ' the call. Records that are not written keep their SendGroup.
                     oAddressInfo.SendConfiguration.SendGroup = "Send"
@@ -651,7 +651,7 @@ Partial Public Class CMessageUtility
         UserInfo.AuthUserSetting = CType(AuthUserSetting, DataObjectV74.Device.UserAuth.Parameter.CAuthUserSetting)
         ' With the Add flag, MakeAuthDataPackageData, which writes only Edit and Remain records,
         ' skips this user until the flag changes.
-        UserInfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
+        UserInfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
 
         If UserInfo.AuthUserSetting.UserName IsNot Nothing AndAlso UserInfo.AuthUserSetting.UserName.Trim.Equals("") Then
         End If
@@ -682,7 +682,7 @@ Partial Public Class CMessageUtility
         End If
 
         TrackInfo.TrackSetting = CType(TrackSetting, DataObjectV74.Device.UserAuth.Parameter.CTrackSetting)
-        TrackInfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
+        TrackInfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
 
         ' Must run after the setting is replaced, since it rewrites the newly loaded limits.
         ConvertTrackFunction(TrackInfo.TrackSetting.FunctionLimit)

@@ -467,10 +467,10 @@ Partial Public Class CMessageUtility
                     = authServerInfo.WhatIsMyServerType()
 
                 Select Case serverType
-                    Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.AuthServerType.AuthServerType_AD
+                    Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.AuthServerType.ActiveDirectory
                         authServerInfo.ActiveDirectoryInfo = backupAuthServerInfo.ActiveDirectoryInfo
 
-                    Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.AuthServerType.AuthServerType_LDAP
+                    Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.AuthServerType.Ldap
                         authServerInfo.LdapServerInfo = backupAuthServerInfo.LdapServerInfo
 
                         With authServerInfo.LdapServerInfo
@@ -489,10 +489,10 @@ Partial Public Class CMessageUtility
                             End If
                         End With
 
-                    Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.AuthServerType.AuthServerType_NTLM
+                    Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.AuthServerType.Ntlm
                         authServerInfo.NtlmInfo = backupAuthServerInfo.NtlmInfo
 
-                    Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.AuthServerType.AuthServerType_EXT
+                    Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.AuthServerType.Ldap
                         authServerInfo.NtlmInfo = backupAuthServerInfo.NtlmInfo
 
                 End Select
@@ -510,7 +510,7 @@ Partial Public Class CMessageUtility
                 authServerInfo.NtlmInfo = Nothing
                 authServerInfo.ServerName = Nothing
                 authServerInfo.ServerType = Nothing
-                authServerInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.normal
+                authServerInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
                 serverSetting.AuthenticationServerInfoList.Add(authServerInfo)
             End If
         Next

@@ -46,7 +46,7 @@ Partial Public Class CMessageUtility
 
                 Select Case oAuthenticationServerInfo.WhatIsMyServerType
                     'PGRADE-1303-M
-                    Case DataObjectV74.Device.Common.CEnumDefine.AuthServerType.ACTIVE_DIRECTORY
+                    Case DataObjectV74.Device.Common.CEnumDefine.AuthServerType.ActiveDirectory
                         oAuthenticationServerInfo.ActiveDirectoryInfo = nAuthenticationServerInfo.ActiveDirectoryInfo
                         'ADD START 2011/02/23 Restriction Cycle Cor
                         If oAuthenticationServerInfo.ActiveDirectoryInfo IsNot Nothing Then
@@ -81,10 +81,10 @@ Partial Public Class CMessageUtility
                         End With
 
                         'MOD E N D 2011/04/06 XML Node Correct
-                    Case DataObjectV74.Device.Common.CEnumDefine.AuthServerType.NTLM_KDC
+                    Case DataObjectV74.Device.Common.CEnumDefine.AuthServerType.Ntlmv2
                         ' NTLM_KDC and NTLM_DOMAIN both keep NtlmInfo.
                         oAuthenticationServerInfo.NtlmInfo = nAuthenticationServerInfo.NtlmInfo
-                    Case DataObjectV74.Device.Common.CEnumDefine.AuthServerType.NTLM_DOMAIN
+                    Case DataObjectV74.Device.Common.CEnumDefine.AuthServerType.Ntlm
                         oAuthenticationServerInfo.NtlmInfo = nAuthenticationServerInfo.NtlmInfo
                 End Select
                 serverGroupSetting.AuthenticationServerInfoList.Add(oAuthenticationServerInfo)
@@ -106,23 +106,23 @@ Partial Public Class CMessageUtility
         For Each oServerGroupInfo As DataObjectV74.Device.UserAuth.Parameter.CServerGroupInfo In serverGroupSetting.ServerGroupInfoList
             ' Groups that were added or copied or edited lose ServerSelect1 and are marked as not
             ' entry info. The same rule is applied to each list below.
-            If oServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.CopyOrEdit Or _
-               oServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+            If oServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.Modified Or _
+               oServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                 oServerGroupInfo.ServerSelect1 = Nothing
                 oServerGroupInfo.IsEntryInfo = False
             End If
         Next
 
         For Each cNewAuthenticationServerInfo As DataObjectV74.Device.UserAuth.Parameter.CAuthenticationServerInfo In serverGroupSetting.AuthenticationServerInfoList
-            If cNewAuthenticationServerInfo.EditFlag = CEnumDefine.EEditFlag.CopyOrEdit Or _
-               cNewAuthenticationServerInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+            If cNewAuthenticationServerInfo.EditFlag = CEnumDefine.EEditFlag.Modified Or _
+               cNewAuthenticationServerInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                 cNewAuthenticationServerInfo.IsEntryInfo = False
             End If
         Next
 
         For Each cIccServerGroupInfo As DataObjectV74.Device.UserAuth.Parameter.CIccServerGroupInfo In serverGroupSetting.IccServerGroupInfoList
-            If cIccServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.CopyOrEdit Or _
-               cIccServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+            If cIccServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.Modified Or _
+               cIccServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                 cIccServerGroupInfo.ServerSelect1 = Nothing
                 cIccServerGroupInfo.IsEntryInfo = False
             End If
@@ -135,24 +135,24 @@ Partial Public Class CMessageUtility
         Next
 
         For Each cIccServerGroupServerInfo As DataObjectV74.Device.UserAuth.Parameter.CIccServerGroupServerInfo In serverGroupSetting.IccServerGroupServerInfoList
-            If cIccServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag.CopyOrEdit Or _
-               cIccServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+            If cIccServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag.Modified Or _
+               cIccServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                 cIccServerGroupServerInfo.IsEntryInfo = False
             End If
         Next
 
         'ADD START 2011/05/24 Simple Server Group
         For Each oSimpleServerGroupInfo As DataObjectV74.Device.UserAuth.Parameter.CSimpleServerGroupInfo In serverGroupSetting.SimpleServerGroupInfoList
-            If oSimpleServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.CopyOrEdit Or _
-               oSimpleServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+            If oSimpleServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.Modified Or _
+               oSimpleServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                 oSimpleServerGroupInfo.ServerSelect1 = Nothing
                 oSimpleServerGroupInfo.IsEntryInfo = False
             End If
         Next
 
         For Each oSimpleServerGroupServerInfo As DataObjectV74.Device.UserAuth.Parameter.CSimpleServerGroupServerInfo In serverGroupSetting.SimpleServerGroupServerInfoList
-            If oSimpleServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag.CopyOrEdit Or _
-               oSimpleServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+            If oSimpleServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag.Modified Or _
+               oSimpleServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                 oSimpleServerGroupServerInfo.IsEntryInfo = False
             End If
         Next

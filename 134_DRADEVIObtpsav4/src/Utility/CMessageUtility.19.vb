@@ -37,23 +37,23 @@ Namespace Utility
                 ' except Unknown and Bio dereferences CardAuthSetting, so it must not be Nothing
                 ' for those types.
                 Select Case CopyAuthDeviceSetting.AuthDataType
-                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Unknown
+                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         CopyAuthDeviceSetting.CardAuthSetting = Nothing
-                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Card
+                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         'カード認証ならカード以外はすべてnull
                         CopyAuthDeviceSetting.BiometricAuthSetting = Nothing            '生体
                         ' Only CardAuthSetting's own fields remain. Both the biometric settings
                         ' and all card attributes are dropped.
                         CopyAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting = Nothing
-                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardOrBio
+                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                         'カードorBioならカード以外はすべてnull
                         CopyAuthDeviceSetting.BiometricAuthSetting = Nothing            '生体
                         CopyAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting = Nothing
-                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardAndBio
+                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                         'カードandBioならカード以外はすべてnull
                         CopyAuthDeviceSetting.BiometricAuthSetting = Nothing            '生体
                         CopyAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting = Nothing
-                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.AuthDevOff
+                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                         CopyAuthDeviceSetting.BiometricAuthSetting = Nothing            '生体
                         ' Unlike AuthDevOffAll, AuthDevOff keeps HidIClass. The attributes not
                         ' listed stay in the message.
@@ -65,11 +65,11 @@ Namespace Utility
                         CopyAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting.HidIClassE = Nothing
                         CopyAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting.HidiClassSeos = Nothing
                     ' Both subtrees are dropped, so the card post-processing below does not run.
-                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Bio
+                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         CopyAuthDeviceSetting.BiometricAuthSetting = Nothing            '生体
                         CopyAuthDeviceSetting.CardAuthSetting = Nothing
-                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BioFingerVein, _
-                         Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BioPalmVein
+                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric, _
+                         Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         '生体用デバイスならカード以外はすべてnull
                         CopyAuthDeviceSetting.BiometricAuthSetting = Nothing            '生体
                         CopyAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting = Nothing
@@ -95,7 +95,7 @@ Namespace Utility
                         CopyAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting.MiFareE = Nothing            'MiFareE
                         CopyAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting.HidIClassE = Nothing         'HidIClassE
                         CopyAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting.HidiClassSeos = Nothing      'HidIClassSeos
-                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MultiCard
+                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                         'マルチオート(Limited)
                         CopyAuthDeviceSetting.BiometricAuthSetting = Nothing            '生体
                         ' MultiCard keeps Ssfc, whose DiscriminationCodeList is counted after
@@ -107,19 +107,19 @@ Namespace Utility
                         CopyAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting.MiFareE = Nothing            'MiFareE
                         CopyAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting.HidIClassE = Nothing         'HidIClassE
                         CopyAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting.HidiClassSeos = Nothing      'HidIClassSeos
-                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Usb
+                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         '汎用USB
                         CopyAuthDeviceSetting.BiometricAuthSetting = Nothing            '生体
                         CopyAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting = Nothing
-                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CloudAuthIntegration
+                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                         'クラウドサービス認証連携
                         CopyAuthDeviceSetting.BiometricAuthSetting = Nothing            '生体
                         CopyAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting = Nothing
-                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.KyoceraCard
+                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         '京セラカード
                         CopyAuthDeviceSetting.BiometricAuthSetting = Nothing            '生体
                         CopyAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting = Nothing
-                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.AuthDevOffAll
+                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                         CopyAuthDeviceSetting.BiometricAuthSetting = Nothing            '生体
                         CopyAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting.MifarePid = Nothing          'MifarePid
                         CopyAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting.Ssfc = Nothing               'SSFC
@@ -130,7 +130,7 @@ Namespace Utility
                         CopyAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting.MiFareE = Nothing            'MiFareE
                         CopyAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting.HidIClassE = Nothing         'HidIClassE
                         CopyAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting.HidiClassSeos = Nothing      'HidIClassSeos
-                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PinCodeSys
+                    Case Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                         'PIN Code Sys
                         CopyAuthDeviceSetting.BiometricAuthSetting = Nothing            '生体
                         CopyAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting = Nothing
@@ -196,7 +196,7 @@ Namespace Utility
 
                 ' The card post-processing runs only when a card setting survived the Select. Bio
                 ' and Unknown always skip it.
-                If CopyAuthDeviceSetting.AuthDataType <> Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Unknown AndAlso _
+                If CopyAuthDeviceSetting.AuthDataType <> Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType AndAlso _
                    CopyAuthDeviceSetting.CardAuthSetting IsNot Nothing Then      '[S1]
 
                     ' An empty CardType2 is treated the same as an unset one.
@@ -328,7 +328,7 @@ Namespace Utility
                 ' directly under the list. For example, 3 Ssfc discrimination codes give
                 ' "<DiscriminationCodeList><ArraySize>3</ArraySize>". The count is 0 when the
                 ' attribute setting, Ssfc or the list is Nothing.
-                If CopyAuthDeviceSetting.AuthDataType = Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MultiCard Then
+                If CopyAuthDeviceSetting.AuthDataType = Dot4.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple Then
                     Dim DiscriminationCodeCount As Integer = 0
 
                     If CopyAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting IsNot Nothing Then

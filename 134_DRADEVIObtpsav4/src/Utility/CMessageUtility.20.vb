@@ -348,7 +348,7 @@ Partial Public Class CMessageUtility
                     ' EditFlag values outside both groups, and address types other than IPv4, IPv6
                     ' and Mac, write no address element.
                     Select Case oAdderssRange.EditFlag
-                        Case Common.CEnumDefine.EEditFlag.Add, Common.CEnumDefine.EEditFlag.None, Common.CEnumDefine.EEditFlag.Update
+                        Case Common.CEnumDefine.EEditFlag.Appended, Common.CEnumDefine.EEditFlag.Registered, Common.CEnumDefine.EEditFlag.Modified
                             If oAdderssRange.AddressType = "IPv4" Then
                                 oSb.Append("<IPv4Address>")
                                 oSb.Append(String.Format("<StartAddress>{0}</StartAddress>", oAdderssRange.IPv4Address.StartAddress))
@@ -361,7 +361,7 @@ Partial Public Class CMessageUtility
                             End If
                         ' Entries flagged for deletion keep their Index, Enable, AddressInOut,
                         ' AddressType and AddressPolicy, but carry empty address values.
-                        Case Common.CEnumDefine.EEditFlag.Delete, Common.CEnumDefine.EEditFlag.DeleteAdd, Common.CEnumDefine.EEditFlag.NoneAndDelete
+                        Case Common.CEnumDefine.EEditFlag.Deleted, Common.CEnumDefine.EEditFlag.NotRegistered
                             If oAdderssRange.AddressType = "IPv4" Then
                                 oSb.Append("<IPv4Address>")
                                 oSb.Append(String.Format("<StartAddress>{0}</StartAddress>", String.Empty))
@@ -417,7 +417,7 @@ Partial Public Class CMessageUtility
                     oSb.Append(String.Format("<AddressType>{0}</AddressType>", oAdderssRange.AddressType))
 
                     Select Case oAdderssRange.EditFlag
-                        Case Common.CEnumDefine.EEditFlag.Add, Common.CEnumDefine.EEditFlag.None, Common.CEnumDefine.EEditFlag.Update
+                        Case Common.CEnumDefine.EEditFlag.Appended, Common.CEnumDefine.EEditFlag.Registered, Common.CEnumDefine.EEditFlag.Modified
                             If oAdderssRange.AddressType = "IPv4" Then
                                 oSb.Append("<IPv4Address>")
                                 oSb.Append(String.Format("<StartAddress>{0}</StartAddress>", oAdderssRange.IPv4Address.StartAddress))
@@ -428,7 +428,7 @@ Partial Public Class CMessageUtility
                             ElseIf oAdderssRange.AddressType = "Mac" Then
                                 oSb.Append(String.Format("<MacAddress>{0}</MacAddress>", oAdderssRange.MacAddress))
                             End If
-                        Case Common.CEnumDefine.EEditFlag.Delete, Common.CEnumDefine.EEditFlag.DeleteAdd, Common.CEnumDefine.EEditFlag.NoneAndDelete
+                        Case Common.CEnumDefine.EEditFlag.Deleted, Common.CEnumDefine.EEditFlag.NotRegistered
                             If oAdderssRange.AddressType = "IPv4" Then
                                 oSb.Append("<IPv4Address>")
                                 oSb.Append(String.Format("<StartAddress>{0}</StartAddress>", String.Empty))

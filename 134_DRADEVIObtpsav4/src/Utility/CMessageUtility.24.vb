@@ -292,7 +292,7 @@ Partial Public Class CMessageUtility
             ' Only entries flagged Delete are written. The collection's enumeration order sets the
             ' record order.
             For Each oData As Device.Address.CAbbr In oAbbrCollection
-                If oData.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If oData.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     sw.WriteLine(normalizedForPackageData(oData.GetPackageDataRecord(False)))
                     RecordCnt = RecordCnt + 1
                     ' The count rises before the key is stored, so keys start at 1 and follow the
@@ -344,7 +344,7 @@ Partial Public Class CMessageUtility
             sw.WriteLine(Address.CGroupAbbr.GetPackageHeader(False))
 
             For Each oData As Device.Address.CGroupAbbr In oGroupAbbrCollection
-                If oData.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If oData.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     sw.WriteLine(normalizedForPackageData(oData.GetPackageDataRecord(False)))
                     RecordCnt = RecordCnt + 1
                     ' Keys are record ordinals from 1 in written order. A GroupAbbrNo flagged
@@ -391,7 +391,7 @@ Partial Public Class CMessageUtility
             sw.WriteLine(Address.CProgramKey.GetPackageHeader(False))
 
             For Each oData As Device.Address.CProgramKey In oProgramKeyCollection
-                If oData.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If oData.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     sw.WriteLine(normalizedForPackageData(oData.GetPackageDataRecord(False)))
                     RecordCnt = RecordCnt + 1
                     ' Keys are record ordinals from 1 in written order, each mapping to the key's
@@ -550,7 +550,7 @@ Partial Public Class CMessageUtility
             For Each oData As Device.Address.CAbbr In oAbbrCollection
                 '編集属性が「1：登録」「0：内容の変更無し」の場合は顔写真情報とみなす。
                 '2の場合、削除属性なので顔写真を送ってしまうとエラー
-                If oData.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.Add OrElse oData.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.None Then
+                If oData.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.Appended OrElse oData.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.Registered Then
                     photoDataStr = oData.SendConfiguration.AddressInfo.PhotoData
                     ' An entry whose photo data is Nothing or empty writes no record and takes no
                     ' key.

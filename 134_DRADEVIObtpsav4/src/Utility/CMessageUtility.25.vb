@@ -41,7 +41,7 @@ Namespace Utility
                 clsSw.WriteLine(CTrackInfo.GetPackageHeader())
                 For Each oTrack As CTrackInfo In oTrackInfoCollection
                     ' 編集フラグが削除であれば出力
-                    If (oTrack.EditFlag = Device.Common.CEnumDefine.EEditFlag.Delete) Then
+                    If (oTrack.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted) Then
                         clsSw.WriteLine(normalizedForPackageData(oTrack.GetPackageDataRecord(False)))
                         iRecordNumber += 1
                         htIDTable(iRecordNumber) = oTrack.TrackSetting.TrackName
@@ -87,7 +87,7 @@ Namespace Utility
                 clsSw.WriteLine(CUserInfo.GetPackageHeader(False))
                 For Each oUser As CUserInfo In oUserInfoCollection
                     ' 編集フラグが削除であれば出力
-                    If (oUser.EditFlag = Device.Common.CEnumDefine.EEditFlag.Delete) Then
+                    If (oUser.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted) Then
                         clsSw.WriteLine(normalizedForPackageData(oUser.GetPackageDataRecord(False, False)))
                         iRecordNumber += 1
                         htIDTable(iRecordNumber) = oUser.AuthUserSetting.UserName

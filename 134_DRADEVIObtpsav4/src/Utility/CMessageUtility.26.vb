@@ -548,7 +548,7 @@ Partial Public Class CMessageUtility
 
             'ユーザ認証ID一覧をコレクションに格納する。
             For Each oUserinfo As DataObjectV74.Device.UserAuth.CUserInfo In oUserInfoCollection
-                If oUserinfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If oUserinfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     objStreamWriter.WriteLine(normalizedForPackageData(oUserinfo.GetPackageDataRecord(True, False)))
                     'ユーザ名/認証IDをIDテーブルに登録する
                     iMaxUserID = iMaxUserID + 1
@@ -612,7 +612,7 @@ Partial Public Class CMessageUtility
             'ユーザ認証ID一覧をコレクションに格納する。
             For Each oUserinfo As DataObjectV74.Device.UserAuth.CUserInfo In oUserInfoCollection
                 '認証1：編集しない（修正しない・追加もしない）
-                If oUserinfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NoEdit Then '（編集対象ではない）
+                If oUserinfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered Then '（編集対象ではない）
                     ' This first pass reserves the IDs of unedited users before any new user is
                     ' placed, so new users cannot take them. A NoEdit user whose AuthNo is not an
                     ' integer reserves nothing.
@@ -627,7 +627,7 @@ Partial Public Class CMessageUtility
             ' written, so users with any other flag, such as Delete, are left out of the file.
             For Each oUserinfo As DataObjectV74.Device.UserAuth.CUserInfo In oUserInfoCollection
                 '認証2：新規
-                If oUserinfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add Then '新規のユーザ
+                If oUserinfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended Then '新規のユーザ
                     Dim i As Integer = -1
                     ' A new user with no integer AuthNo, or one below 1, gets the lowest free ID
                     ' from 1 to 1000. With 1, 2 and 4 taken, it gets 3.
@@ -663,7 +663,7 @@ Partial Public Class CMessageUtility
                     End If
                     ' Records the ID finally chosen, so later new users in the same pass skip it.
                     htIDTable(iMaxUserID) = oUserinfo.AuthUserSetting.UserName
-                ElseIf oUserinfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NoEdit Then
+                ElseIf oUserinfo.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     objStreamWriter.WriteLine(normalizedForPackageData(oUserinfo.GetPackageDataRecord(False, True)))
                 End If
             Next

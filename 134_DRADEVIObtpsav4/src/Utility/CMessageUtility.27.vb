@@ -99,7 +99,7 @@ Partial Public Class CMessageUtility
 
 			For Each oUserInfo As CUserInfo In oUserInfoCollection
 				''フラグが無変更、追加、更新のもののみ対象
-				If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Update OrElse oUserInfo.EditFlag = CEnumDefine.EEditFlag.NoChanges Then
+				If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified OrElse oUserInfo.EditFlag = CEnumDefine.EEditFlag.Registered Then
 
 
 					' Users with data for the primary type are written without looking at
@@ -176,7 +176,7 @@ Partial Public Class CMessageUtility
 			objWriter.WriteLine(bt.psa.v4.DataObjectV74.Device.Address.CGroupAbbr.GetPackageHeader(True))
 			For Each oGroupAbbr As bt.psa.v4.DataObjectV74.Device.Address.CGroupAbbr In oGroupAbbrCollection
 				'フラグが無変更、追加、更新のもののみ対象
-				If oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Update OrElse oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.NoChanges Then
+				If oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Modified OrElse oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Registered Then
 					objWriter.WriteLine(normalizedForPackageData(oGroupAbbr.GetPackageDataRecord(True)))
 					lNum += 1
 					htIDTable(lNum) = oGroupAbbr.GroupAbbrNo
@@ -348,7 +348,7 @@ Partial Public Class CMessageUtility
 
 			For Each oProgramKey As bt.psa.v4.DataObjectV74.Device.Address.CProgramKey In oProgramKeyCollection
 				'フラグがが消去のもののみを対象とする
-				If oProgramKey.EditFlag = CEnumDefine.EEditFlag.Delete Then
+				If oProgramKey.EditFlag = CEnumDefine.EEditFlag.Deleted Then
 					objWriter.WriteLine(normalizedForPackageData(oProgramKey.GetPackageDataRecord(True)))
 					lNum += 1
 					htIDTable(lNum) = oProgramKey.KeyNo		'IDはprogram Keyno(1~500)
@@ -399,7 +399,7 @@ Partial Public Class CMessageUtility
 			objWriter.WriteLine(bt.psa.v4.DataObjectV74.Device.Address.CGroupAbbr.GetPackageHeader(True))
 			For Each oGroupAbbr As bt.psa.v4.DataObjectV74.Device.Address.CGroupAbbr In oGroupAbbrCollection
 				'フラグが削除のもののみ対象
-				If oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Delete Then
+				If oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Deleted Then
 					objWriter.WriteLine(normalizedForPackageData(oGroupAbbr.GetPackageDataRecord(True)))
 					lNum += 1
 					htIDTable(lNum) = oGroupAbbr.GroupAbbrNo
@@ -448,7 +448,7 @@ Partial Public Class CMessageUtility
 			objWriter.WriteLine(bt.psa.v4.DataObjectV74.Device.Address.CAbbr.GetPackageHeader(True))
 			For Each oAbbr As bt.psa.v4.DataObjectV74.Device.Address.CAbbr In oAbbrCollection
 				'フラグが削除のもののみを対象とする
-				If oAbbr.EditFlag = CEnumDefine.EEditFlag.Delete Then
+				If oAbbr.EditFlag = CEnumDefine.EEditFlag.Deleted Then
 					objWriter.WriteLine(normalizedForPackageData(oAbbr.GetPackageDataRecord(True)))
 					lNum += 1
 					' Duplicate AbbrNo values each get their own line and key, because the key is
@@ -501,7 +501,7 @@ Partial Public Class CMessageUtility
 			objWriter.WriteLine(bt.psa.v4.DataObjectV74.Device.Address.CAbbr.GetPackageHeader(True))
 			For Each oAbbr As bt.psa.v4.DataObjectV74.Device.Address.CAbbr In oAbbrCollection
 				'フラグが無変更、追加、更新のもののみを対象とする
-				If oAbbr.EditFlag = CEnumDefine.EEditFlag.Update OrElse oAbbr.EditFlag = CEnumDefine.EEditFlag.NoChanges Then
+				If oAbbr.EditFlag = CEnumDefine.EEditFlag.Modified OrElse oAbbr.EditFlag = CEnumDefine.EEditFlag.Registered Then
 					' Only the exact value "Photo" is blanked before the record is built. Other
 					' image types are written as they are.
 					If oAbbr.SendConfiguration.AddressInfo.ImageType = "Photo" Then		'「Photo」を一度「MixedContent」で制御してから、空白で制御
@@ -558,7 +558,7 @@ Partial Public Class CMessageUtility
 
 			For Each oProgramKeyNo As bt.psa.v4.DataObjectV74.Device.Address.CProgramKey In oProgramKeyCollection
 				'フラグが無変更、追加、更新のもののみを対象とする
-				If oProgramKeyNo.EditFlag = CEnumDefine.EEditFlag.Update OrElse oProgramKeyNo.EditFlag = CEnumDefine.EEditFlag.NoChanges Then
+				If oProgramKeyNo.EditFlag = CEnumDefine.EEditFlag.Modified OrElse oProgramKeyNo.EditFlag = CEnumDefine.EEditFlag.Registered Then
 					' Every exported key is written with SendGroup "Send", whatever it held
 					' before.
 					oProgramKeyNo.SendConfiguration.SendGroup = "Send"	'制御前はSendかDialMofidyしかないので、ここでは出力時にはSendに強制

@@ -256,27 +256,27 @@ Partial Public Class CMessageUtility
                         ' empty start address gives prstByte_none, and any text gives
                         ' prstByte_edit.
                         If (.AddressRangeList.Item(IpAddressCount).IPv4Address.StartAddress.Equals(String.Empty)) Or (.AddressRangeList.Item(IpAddressCount).IPv4Address.StartAddress.Equals("")) Then
-                            .AddressRangeList.Item(IpAddressCount).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.prstByte_none
+                            .AddressRangeList.Item(IpAddressCount).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         Else
-                            .AddressRangeList.Item(IpAddressCount).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.prstByte_edit
+                            .AddressRangeList.Item(IpAddressCount).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
                         End If
                     ElseIf .AddressRangeList.Item(IpAddressCount).AddressType = "IPv6" Then
                         ' The whole IPv6Address text is stored as one string. Empty text gives
                         ' prstByte_none.
                         .AddressRangeList.Item(IpAddressCount).IPv6Address = xmlDoc_cur.SelectSingleNode("//IPv6Address").InnerText
                         If (.AddressRangeList.Item(IpAddressCount).IPv6Address.Equals(String.Empty)) Or (.AddressRangeList.Item(IpAddressCount).IPv6Address.Equals("")) Then
-                            .AddressRangeList.Item(IpAddressCount).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.prstByte_none
+                            .AddressRangeList.Item(IpAddressCount).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         Else
-                            .AddressRangeList.Item(IpAddressCount).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.prstByte_edit
+                            .AddressRangeList.Item(IpAddressCount).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
                         End If
                     ElseIf .AddressRangeList.Item(IpAddressCount).AddressType = "Mac" Then
                         ' Empty MacAddress text gives prstByte_none, and any text gives
                         ' prstByte_edit.
                         .AddressRangeList.Item(IpAddressCount).MacAddress = xmlDoc_cur.SelectSingleNode("//MacAddress").InnerText
                         If (.AddressRangeList.Item(IpAddressCount).MacAddress.Equals(String.Empty)) Or (.AddressRangeList.Item(IpAddressCount).MacAddress.Equals("")) Then
-                            .AddressRangeList.Item(IpAddressCount).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.prstByte_none
+                            .AddressRangeList.Item(IpAddressCount).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         Else
-                            .AddressRangeList.Item(IpAddressCount).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.prstByte_edit
+                            .AddressRangeList.Item(IpAddressCount).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
                         End If
                     End If
                     ' AddressPolicy is read for every entry, whatever its AddressType, and throws

@@ -556,7 +556,7 @@ Namespace Utility
                 Abbr = CType(obj, CAbbr)
                 ' This overrides any EditFlag carried in the XML, so the entry is marked as an
                 ' update.
-                Abbr.EditFlag = CEnumDefine.EEditFlag.Update
+                Abbr.EditFlag = CEnumDefine.EEditFlag.Modified
                 Return True
             End If
             Return False
@@ -601,7 +601,7 @@ Namespace Utility
             Dim obj As Object = xmlSerializer.Deserialize(CType(New StringReader(xmlMessage), TextReader))
             If Not obj Is Nothing Then
                 GroupAbbr = CType(obj, CGroupAbbr)
-                GroupAbbr.EditFlag = CEnumDefine.EEditFlag.Update
+                GroupAbbr.EditFlag = CEnumDefine.EEditFlag.Modified
                 Return True
             End If
             Return False
@@ -644,7 +644,7 @@ Namespace Utility
                     End With
                 End If
 
-                ProgramKey.EditFlag = CEnumDefine.EEditFlag.Update
+                ProgramKey.EditFlag = CEnumDefine.EEditFlag.Modified
                 Return True
             End If
             Return False

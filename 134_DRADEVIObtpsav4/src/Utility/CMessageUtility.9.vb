@@ -46,13 +46,13 @@ Namespace Utility
                 ' marked for editing.
                 AuthSetting = data
                 'edit flag
-                AuthSetting.EditFlag = EEditFlag.All
-                AuthSetting.ServerEditFlag = EEditFlag.All
-                AuthSetting.ExtensionServerEditFlag = EEditFlag.All
-                AuthSetting.JobExecutionEditFlag = EEditFlag.All
-                AuthSetting.AuthDataSearch.EditFlag = EEditFlag.All
-                AuthSetting.StrengthenAuthSetting.EditFlag = EEditFlag.All
-                AuthSetting.ServerGroupSetting.EditFlag = EEditFlag.All
+                AuthSetting.EditFlag = EEditFlag.Registered
+                AuthSetting.ServerEditFlag = EEditFlag.Registered
+                AuthSetting.ExtensionServerEditFlag = EEditFlag.Registered
+                AuthSetting.JobExecutionEditFlag = EEditFlag.Registered
+                AuthSetting.AuthDataSearch.EditFlag = EEditFlag.Registered
+                AuthSetting.StrengthenAuthSetting.EditFlag = EEditFlag.Registered
+                AuthSetting.ServerGroupSetting.EditFlag = EEditFlag.Registered
 
 
                 ''''''''''''''''''''''''''''''' Common ''''''''''''''''''''''''''''''''
@@ -98,37 +98,37 @@ Namespace Utility
                     ' Only entries with IsEntryInfo set are marked for editing; the others keep
                     ' the EditFlag they were deserialized with.
                     If AuthSetting.ServerGroupSetting.AuthenticationServerInfoList(indx).IsEntryInfo = True Then
-                        AuthSetting.ServerGroupSetting.AuthenticationServerInfoList(indx).EditFlag = EEditFlag.All
+                        AuthSetting.ServerGroupSetting.AuthenticationServerInfoList(indx).EditFlag = EEditFlag.Registered
                     End If
                 Next
                 'server group
                 For indx As Integer = 0 To AuthSetting.ServerGroupSetting.ServerGroupInfoList.Count - 1
                     If AuthSetting.ServerGroupSetting.ServerGroupInfoList(indx).IsEntryInfo = True Then
-                        AuthSetting.ServerGroupSetting.ServerGroupInfoList(indx).EditFlag = EEditFlag.All
+                        AuthSetting.ServerGroupSetting.ServerGroupInfoList(indx).EditFlag = EEditFlag.Registered
                     End If
                 Next
                 'Icc server group
                 For indx As Integer = 0 To AuthSetting.ServerGroupSetting.IccServerGroupInfoList.Count - 1
                     If AuthSetting.ServerGroupSetting.IccServerGroupInfoList(indx).IsEntryInfo = True Then
-                        AuthSetting.ServerGroupSetting.IccServerGroupInfoList(indx).EditFlag = EEditFlag.All
+                        AuthSetting.ServerGroupSetting.IccServerGroupInfoList(indx).EditFlag = EEditFlag.Registered
                     End If
                 Next
                 'Icc server group
                 For indx As Integer = 0 To AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList.Count - 1
                     If AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList(indx).IsEntryInfo = True Then
-                        AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList(indx).EditFlag = EEditFlag.All
+                        AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList(indx).EditFlag = EEditFlag.Registered
                     End If
                 Next
                 'Simple server group
                 For indx As Integer = 0 To AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList.Count - 1
                     If AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList(indx).IsEntryInfo = True Then
-                        AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList(indx).EditFlag = EEditFlag.All
+                        AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList(indx).EditFlag = EEditFlag.Registered
                     End If
                 Next
                 'simple server group
                 For indx As Integer = 0 To AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList.Count - 1
                     If AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList(indx).IsEntryInfo = True Then
-                        AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList(indx).EditFlag = EEditFlag.All
+                        AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList(indx).EditFlag = EEditFlag.Registered
                     End If
                 Next
 

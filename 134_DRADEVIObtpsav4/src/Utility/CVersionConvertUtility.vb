@@ -546,7 +546,7 @@ Namespace Utility
                 ' TrackAuth without server authentication and without tracking with
                 ' authentication.
                 If oapVersion.Major <> 4 OrElse oapVersion.Minor < 1 Then
-                    If targetAuth.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackAuth Then
+                    If targetAuth.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackAccount Then
                         If Not targetAuth.AuthSetting.AuthMode.IsAuthTypeServer AndAlso
                            Not targetAuth.AuthSetting.IsTrackWithAuthentication AndAlso
                            targetAuth.AuthSetting.AuthMode.IsPublicUser Then
@@ -565,7 +565,7 @@ Namespace Utility
         ''' <param name="sourceAuth">Auth device setting of connected device</param>
         ''' <param name="oapVersion">API version</param>
         <CLSCompliant(False)>
-        Public Shared Sub UpdateAuthDeviceSetting(oCanCard As CEnableCardType, targetAuth As CAuthDeviceSetting, sourceAuth As CAuthDeviceSetting, oapVersion As ExVersion)
+        Public Shared Sub UpdateAuthDeviceSetting(oCanCard As DataObjectV74.Device.AdminSetting.DetailInfo.Parameter.CEnableCardType, targetAuth As CAuthDeviceSetting, sourceAuth As CAuthDeviceSetting, oapVersion As ExVersion)
             ' sourceAuth is changed in place to what targetAuth allows, and targetAuth is only
             ' read. Where a setting is disabled, DeviceAuthMethod becomes "None" and the setting
             ' is replaced by a new empty object.

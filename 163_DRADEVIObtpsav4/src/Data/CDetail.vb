@@ -1,4 +1,3 @@
-Imports DRADEVIO.bt.psa.v4.SdkLibV71.ComSequence
 
 
 Namespace Data

@@ -207,7 +207,7 @@ Public Class CAuthRestoreWriteLocal
     ''' <remarks></remarks>
     Public Event NextProgress(ByVal count As Double) Implements IComExecutable.NextProgress
 
-    Public Property Parent() As System.Windows.Forms.Form
+    Public Property Parent() As System.Windows.Forms.Form Implements IComExecutable.Parent
         Get
             Return m_Parent
         End Get
@@ -284,14 +284,14 @@ Public Class CAuthRestoreWriteLocal
         ' Which list is dropped depends on the mode. No-auth/private and external modes clear
         ' users, card mode clears card users, and ABCPKI or any other mode keeps both.
         Select Case Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-            Case DataObjectV74.Device.UserAuth.CAuthSetting.EAuthModeSimple.E_NONE_Or_PRIVATEAuth, _
-                 DataObjectV74.Device.UserAuth.CAuthSetting.EAuthModeSimple.E_EXTERNALAuth
+            Case DataObjectV74.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount, _
+                 DataObjectV74.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                 Me.m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
 
-            Case DataObjectV74.Device.UserAuth.CAuthSetting.EAuthModeSimple.E_CARD
+            Case DataObjectV74.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                 Me.m_targetDevice.DeviceDataB02.Authentication.TrackCollection.Clear()
 
-            Case DataObjectV74.Device.UserAuth.CAuthSetting.EAuthModeSimple.E_ABCPKI
+            Case DataObjectV74.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
         End Select
 
         'VLAN
@@ -316,14 +316,14 @@ Public Class CAuthRestoreWriteLocal
             End If
 
             Select Case Me.m_targetDevice.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode
-                Case DataObjectV74.Device.UserAuth.CAuthSetting.EAuthModeSimple.E_NONE_Or_PRIVATEAuth, _
-                     DataObjectV74.Device.UserAuth.CAuthSetting.EAuthModeSimple.E_EXTERNALAuth
+                Case DataObjectV74.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount, _
+                     DataObjectV74.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Me.m_targetDevice.DeviceDataB02VLAN.Authentication.UserCollection.Clear()
 
-                Case DataObjectV74.Device.UserAuth.CAuthSetting.EAuthModeSimple.E_CARD
+                Case DataObjectV74.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     Me.m_targetDevice.DeviceDataB02VLAN.Authentication.TrackCollection.Clear()
 
-                Case DataObjectV74.Device.UserAuth.CAuthSetting.EAuthModeSimple.E_ABCPKI
+                Case DataObjectV74.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
             End Select
 
         End If
@@ -341,7 +341,7 @@ Public Class CAuthRestoreWriteLocal
     ''' </summary>
     ''' <param name="count"></param>
     ''' <remarks></remarks>
-    Public Event NextDevice(ByVal count As Double) Implements IComExecutable.NextDevice
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
     ''' <summary>
     ''' ユーザーボックスの削除範囲選択オプションを設定する。

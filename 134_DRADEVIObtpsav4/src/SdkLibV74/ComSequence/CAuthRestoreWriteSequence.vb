@@ -1529,24 +1529,24 @@ Namespace SdkLibV74.ComSequence
                     If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Hid Then
                         Return True
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfG
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FcfG Then
+                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FcfGeneral Then
                         Return True
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfC
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FcfC Then
+                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FcfCampus Then
                         Return True
                     End If
                 Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                     If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Ssfc Then
                         Return True
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.Legic
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Legic Then
+                Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.LegicPid Then
                         Return True
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGC_Priv
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FcfGC_Priv Then
+                Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FelicaPrivate Then
                         Return True
                     End If
                 Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
@@ -1610,7 +1610,7 @@ Namespace SdkLibV74.ComSequence
 
 
                     '2013/03/27 生体ロックしてる状況で復元しても再認証が必要にならない不具合
-                    Dim tmpDeviceAuthType As CAuthDeviceSetting.AuthDataTypeEnum = CAuthDeviceSetting.AuthDataTypeEnum.None_5  ' CardAuthDataがあるのにデバイス認証がCardAuthでない場合、認カードは利用できない
+                    Dim tmpDeviceAuthType As CAuthDeviceSetting.AuthDataTypeEnum = CAuthDeviceSetting.AuthDataTypeEnum.None  ' CardAuthDataがあるのにデバイス認証がCardAuthでない場合、認カードは利用できない
 
                     ' For a biometric device, stored data is dropped when the backup's biometric
                     ' device type differs from the device's current one.
@@ -1625,14 +1625,14 @@ Namespace SdkLibV74.ComSequence
 
                             End If
 
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.None_5
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.None
                             'Do Nothing([bug 98]時の処理)
                         Case Else
                             ' The second device type is tried only when it is Biometric or None_5;
                             ' otherwise the user keeps None_5 and no data is cleared below.
                             If UserEditForCardType(user, deviceAuthType) Then
                                 tmpDeviceAuthType = deviceAuthType
-                            ElseIf deviceAuthType2 = CAuthDeviceSetting.AuthDataTypeEnum.Biometric OrElse deviceAuthType2 = CAuthDeviceSetting.AuthDataTypeEnum.None_5 Then
+                            ElseIf deviceAuthType2 = CAuthDeviceSetting.AuthDataTypeEnum.Biometric OrElse deviceAuthType2 = CAuthDeviceSetting.AuthDataTypeEnum.None Then
                                 '[bug 98]時の処理も通す'
                                 If UserEditForCardType(user, deviceAuthType2) Then
                                     tmpDeviceAuthType = deviceAuthType2
@@ -1672,14 +1672,14 @@ Namespace SdkLibV74.ComSequence
                                 user.AuthUserSetting.BiometricAuthData = Nothing
                                 user.UserAuthData.AuthData = ""
                             End If
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.FcfG
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                             If user.UserAuthData.CardType = "FcfGeneral" Then
                             Else
                                 user.AuthUserSetting.CardAuthData = Nothing
                                 user.AuthUserSetting.BiometricAuthData = Nothing
                                 user.UserAuthData.AuthData = ""
                             End If
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.FcfC
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                             If user.UserAuthData.CardType = "FcfCampus" Then
                             Else
                                 user.AuthUserSetting.CardAuthData = Nothing
@@ -1693,14 +1693,14 @@ Namespace SdkLibV74.ComSequence
                                 user.AuthUserSetting.BiometricAuthData = Nothing
                                 user.UserAuthData.AuthData = ""
                             End If
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.Legic
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                             If user.UserAuthData.CardType = "LegicPid" Then
                             Else
                                 user.AuthUserSetting.CardAuthData = Nothing
                                 user.AuthUserSetting.BiometricAuthData = Nothing
                                 user.UserAuthData.AuthData = ""
                             End If
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGC_Priv
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                             If user.UserAuthData.CardType = "MifarePid" Then
                             Else
                                 user.AuthUserSetting.CardAuthData = Nothing

@@ -2,7 +2,7 @@ Option Explicit On
 Option Strict On
 Imports DRADEVIO.bt.psa.v4.DataObjectV74
 Imports DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth
-Imports DRADEVIO.bt.psa.v4.SdkLibV74.CSdkSequence
+Imports DRADEVIO.bt.psa.v4.SdkLibV74.ComSequence.CSdkSequence
 
 Namespace SdkLibV74.ComSequence
 
@@ -11,8 +11,8 @@ Namespace SdkLibV74.ComSequence
     ''' BoxDeleteOption before calling Execute, then read Device and ExecuteResult after TakEnd.
     ''' </summary>
     Public Class CChangeAuthModeWriteLocal
-        Inherits DRADEVIO.bt.psa.v4.SdkLibV74.CSdkSequence
-        Implements DRADEVIO.bt.psa.v4.SdkLibV74.IComExecutable
+        Inherits DRADEVIO.bt.psa.v4.SdkLibV74.ComSequence.CSdkSequence
+        Implements DRADEVIO.bt.psa.v4.SdkLibV74.ComSequence.IComExecutable
 
         ''' <summary>
         '''     プログレスバーの状態を通知するイベント
@@ -30,10 +30,10 @@ Namespace SdkLibV74.ComSequence
             Dim orgMode As CAuthSetting.ETrackModeSimple = device.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode
             Dim afterMode As CAuthSetting.ETrackModeSimple = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
 
-            If ((orgMode = CAuthSetting.ETrackModeSimple.E_ID_ONLY) AndAlso (afterMode = CAuthSetting.ETrackModeSimple.E_ID_PASS)) Then
+            If ((orgMode = CAuthSetting.ETrackModeSimple.Password) AndAlso (afterMode = CAuthSetting.ETrackModeSimple.Account)) Then
                 flg = True
             End If
-            If ((orgMode = CAuthSetting.ETrackModeSimple.E_ID_PASS) AndAlso (afterMode = CAuthSetting.ETrackModeSimple.E_ID_ONLY)) Then
+            If ((orgMode = CAuthSetting.ETrackModeSimple.Account) AndAlso (afterMode = CAuthSetting.ETrackModeSimple.Password)) Then
                 flg = True
             End If
 
@@ -44,7 +44,7 @@ Namespace SdkLibV74.ComSequence
                     ' Going to ID-only, the password becomes the name and TrackInfo is emptied.
                     ' Example: name "A", password "B" becomes name "B", password "B", info "".
                     ' Going to ID-with-password, name "A" gives password "A" and info "A".
-                    If afterMode = CAuthSetting.ETrackModeSimple.E_ID_ONLY Then
+                    If afterMode = CAuthSetting.ETrackModeSimple.Password Then
                         TrackCollection.Item(i).TrackSetting.TrackName = TrackCollection.Item(i).TrackSetting.TrackPassword
                         TrackCollection.Item(i).TrackSetting.TrackInfo = ""
                     Else
@@ -85,7 +85,7 @@ Namespace SdkLibV74.ComSequence
         '''     認証方式からローカルに変更を行う
         ''' </summary>
         ''' <remarks></remarks>
-        Public Sub Execute() Implements DRADEVIO.bt.psa.v4.SdkLibV74.IComExecutable.Execute
+        Public Sub Execute() Implements DRADEVIO.bt.psa.v4.SdkLibV74.ComSequence.IComExecutable.Execute
             '初期処理
             System.Windows.Forms.Application.DoEvents()
 
@@ -187,8 +187,8 @@ Namespace SdkLibV74.ComSequence
                 '認証形式からボックスを削除または、リセット
                 Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
                     'ユーザー認証・ユーザー認証（Active Directory設定）
-                    Case CAuthSetting.EAuthModeSimple.E_USER,
-                         CAuthSetting.EAuthModeSimple.E_LDAP
+                    Case CAuthSetting.EAuthModeSimple.UserAuth,
+                         CAuthSetting.EAuthModeSimple.MiddleServer
                         Dim i As Integer
                         ' Walks from the end so RemoveAt does not shift entries not yet visited;
                         ' an empty list skips the loop.
@@ -211,7 +211,7 @@ Namespace SdkLibV74.ComSequence
                         Next
 
                         'トラック・クリック認証
-                    Case CAuthSetting.EAuthModeSimple.E_TRACK
+                    Case CAuthSetting.EAuthModeSimple.TrackAccount
                         Dim i As Integer
                         For i = m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
                             If m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList(i).ComInf.BoxAttribute.Attribute = "Private" AndAlso
@@ -232,7 +232,7 @@ Namespace SdkLibV74.ComSequence
                         m_targetDevice.DeviceDataB02.Authentication.TrackCollection.Clear()
 
                         '認証しない
-                    Case CAuthSetting.EAuthModeSimple.E_NOSET
+                    Case CAuthSetting.EAuthModeSimple.None
 
                 End Select
 
@@ -278,8 +278,8 @@ Namespace SdkLibV74.ComSequence
                 '認証形式からボックスを削除または、リセット
                 Select Case m_targetDevice.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode
                     'ユーザー認証・ユーザー認証（Active Directory設定）
-                    Case CAuthSetting.EAuthModeSimple.E_USER,
-                         CAuthSetting.EAuthModeSimple.E_LDAP
+                    Case CAuthSetting.EAuthModeSimple.UserAuth,
+                         CAuthSetting.EAuthModeSimple.MiddleServer
                         For i As Integer = m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
                             '個人ボックス
                             If m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList(i).ComInf.BoxAttribute.Attribute = "Private" AndAlso
@@ -296,7 +296,7 @@ Namespace SdkLibV74.ComSequence
                         Next
 
                         'トラック・クリック認証
-                    Case CAuthSetting.EAuthModeSimple.E_TRACK
+                    Case CAuthSetting.EAuthModeSimple.TrackAccount
                         For i As Integer = m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
                             If m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList(i).ComInf.BoxAttribute.Attribute = "Private" AndAlso
                                 m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList(i).ComInf.BoxAttribute.BoxType = "Group" Then
@@ -315,7 +315,7 @@ Namespace SdkLibV74.ComSequence
                         m_targetDevice.DeviceDataB02VLAN.Authentication.TrackCollection.Clear()
 
                         '認証しない
-                    Case CAuthSetting.EAuthModeSimple.E_NOSET
+                    Case CAuthSetting.EAuthModeSimple.None
 
                 End Select
 
@@ -343,7 +343,7 @@ Namespace SdkLibV74.ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property Device() As DRADEVIO.bt.psa.v4.DataObjectV74.CDevice Implements DRADEVIO.bt.psa.v4.SdkLibV74.IComExecutable.Device
+        Public Property Device() As DRADEVIO.bt.psa.v4.DataObjectV74.CDevice Implements DRADEVIO.bt.psa.v4.SdkLibV74.ComSequence.IComExecutable.Device
             Get
                 ' Stays Nothing until Execute gets past its null check, unless set directly.
                 Return m_ResultDevice
@@ -359,7 +359,7 @@ Namespace SdkLibV74.ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property [ExecuteResult]() As Boolean Implements DRADEVIO.bt.psa.v4.SdkLibV74.IComExecutable.ExecuteResult
+        Public ReadOnly Property [ExecuteResult]() As Boolean Implements DRADEVIO.bt.psa.v4.SdkLibV74.ComSequence.IComExecutable.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get
@@ -388,7 +388,7 @@ Namespace SdkLibV74.ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property [Parent]() As System.Windows.Forms.Form Implements DRADEVIO.bt.psa.v4.SdkLibV74.IComExecutable.Parent
+        Public Property [Parent]() As System.Windows.Forms.Form Implements DRADEVIO.bt.psa.v4.SdkLibV74.ComSequence.IComExecutable.Parent
             Get
                 Return m_Parent
             End Get
@@ -401,13 +401,13 @@ Namespace SdkLibV74.ComSequence
         '''     ポーズした時のイベント
         ''' </summary>
         ''' <remarks></remarks>
-        Public Event PauseProgress(ByVal bIsPuase As Boolean) Implements DRADEVIO.bt.psa.v4.SdkLibV74.IComExecutable.PauseProgress
+        Public Event PauseProgress(ByVal bIsPuase As Boolean) Implements DRADEVIO.bt.psa.v4.SdkLibV74.ComSequence.IComExecutable.PauseProgress
 
         ''' <summary>
         '''     操作が終了した時に通知
         ''' </summary>
         ''' <remarks></remarks>
-        Public Event TakEnd() Implements DRADEVIO.bt.psa.v4.SdkLibV74.IComExecutable.TakEnd
+        Public Event TakEnd() Implements DRADEVIO.bt.psa.v4.SdkLibV74.ComSequence.IComExecutable.TakEnd
 
         ''' <summary>
         '''     操作している装置情報を管理するデータ
@@ -415,7 +415,7 @@ Namespace SdkLibV74.ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property [DeviceManagementInfo]() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements DRADEVIO.bt.psa.v4.SdkLibV74.IComExecutable.DeviceManagementInfo
+        Public Property [DeviceManagementInfo]() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements DRADEVIO.bt.psa.v4.SdkLibV74.ComSequence.IComExecutable.DeviceManagementInfo
             Get
                 Return m_DeviceManagementInfo
             End Get
@@ -430,7 +430,7 @@ Namespace SdkLibV74.ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property [LastSdkErrorInfo]() As Integer Implements DRADEVIO.bt.psa.v4.SdkLibV74.IComExecutable.LastSdkErrorInfo
+        Public Property [LastSdkErrorInfo]() As Integer Implements DRADEVIO.bt.psa.v4.SdkLibV74.ComSequence.IComExecutable.LastSdkErrorInfo
             Get
                 ' Throws InvalidCastException when faultcode is not a numeric string.
                 Return CInt(m_Fault.faultcode)
@@ -446,7 +446,7 @@ Namespace SdkLibV74.ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property [LastOpenAPIErrorDetail]() As String Implements DRADEVIO.bt.psa.v4.SdkLibV74.IComExecutable.LastOpenAPIErrorDetail
+        Public Property [LastOpenAPIErrorDetail]() As String Implements DRADEVIO.bt.psa.v4.SdkLibV74.ComSequence.IComExecutable.LastOpenAPIErrorDetail
             Get
                 Return m_Fault.faultstring
             End Get
@@ -458,7 +458,7 @@ Namespace SdkLibV74.ComSequence
 
 #Region "【IComSequenceインターフェース】"
 
-        Public Event NextProgress(ByVal percentage As Double) Implements DRADEVIO.bt.psa.v4.SdkLibV74.IComExecutable.NextProgress
+        Public Event NextProgress(ByVal percentage As Double) Implements DRADEVIO.bt.psa.v4.SdkLibV74.ComSequence.IComExecutable.NextProgress
 
         ''' <summary>
         '''     認証をローカルに変更する為の情報をロードするのか
@@ -528,7 +528,7 @@ Namespace SdkLibV74.ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property [LogFileName]() As String
+        Public ReadOnly Property [LogFileName]() As String Implements IComExecutable.LogFileName
             Get
                 ' Returns an empty string when no logger exists, so callers need not test for
                 ' Nothing.
@@ -540,7 +540,7 @@ Namespace SdkLibV74.ComSequence
             End Get
         End Property
 
-        Public Event NextDevice() Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
 #End Region
 

@@ -699,7 +699,7 @@ Namespace SdkLibV74.ComSequence
                     ' Group boxes get a track owner whenever the edited SimpleTrackMode is not
                     ' _NC_. This runs after tracks are registered, and each box's TrackID comes
                     ' from the loaded box list.
-                    If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple._NC_ Then
+                    If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
                         bRet = ChangeBoxTypeToGroup(m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList)
                         If Not bRet Then
                             LastError = ESDKLIBERROR.BOX_CHANGE_OWNER
@@ -825,9 +825,9 @@ Namespace SdkLibV74.ComSequence
             ' name A with password 123 becomes name 123 with empty info under PW_ONLY.
             Dim trackMode1 As CAuthSetting.ETrackModeSimple = device.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode
             Dim trackMode2 As CAuthSetting.ETrackModeSimple = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
-            If trackMode1 = CAuthSetting.ETrackModeSimple.ID_PW AndAlso trackMode2 = CAuthSetting.ETrackModeSimple.PW_ONLY Then
+            If trackMode1 = CAuthSetting.ETrackModeSimple.Account AndAlso trackMode2 = CAuthSetting.ETrackModeSimple.Password Then
                 dataChange = True
-            ElseIf trackMode1 = CAuthSetting.ETrackModeSimple.PW_ONLY AndAlso trackMode2 = CAuthSetting.ETrackModeSimple.ID_PW Then
+            ElseIf trackMode1 = CAuthSetting.ETrackModeSimple.Password AndAlso trackMode2 = CAuthSetting.ETrackModeSimple.Account Then
                 dataChange = True
             Else
                 Return
@@ -835,7 +835,7 @@ Namespace SdkLibV74.ComSequence
 
             Dim colTrack As CTrackInfoCollection = device.DeviceData.Authentication.TrackCollection
             For no As Integer = 0 To colTrack.Count - 1
-                If trackMode2 = CAuthSetting.ETrackModeSimple.PW_ONLY Then
+                If trackMode2 = CAuthSetting.ETrackModeSimple.Password Then
                     colTrack(no).TrackSetting.TrackName = colTrack(no).TrackSetting.TrackPassword
                     colTrack(no).TrackSetting.TrackInfo = ""
                 Else
@@ -1135,7 +1135,7 @@ Namespace SdkLibV74.ComSequence
                 iNewNo = (i + 1).ToString
                 oTrackInfoCollection(i).TrackSetting.TrackID = iNewNo
                 oTrackInfoCollection(i).TrackCounter.TrackID = iNewNo
-                oTrackInfoCollection(i).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modify
+                oTrackInfoCollection(i).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                 oTrackIDLinkTable(iOldNo) = iNewNo
             Next
         End Sub
@@ -1198,14 +1198,14 @@ Namespace SdkLibV74.ComSequence
                     oUserInfoCollection(i).AuthUserSetting.AuthNo = sAuthNo
                 End If
                 oUserInfoCollection(i).AuthCounter.AuthNo = sAuthNo
-                oUserInfoCollection(i).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modify
+                oUserInfoCollection(i).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
             Next
         End Sub
 
         ''' <summary>
         ''' Holds the result built by Execute, which replaces any value set before it runs.
         ''' </summary>
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get
@@ -1214,7 +1214,7 @@ Namespace SdkLibV74.ComSequence
             End Set
         End Property
 
-        Public Event NextDevice(ByVal started As Integer, ByVal percentage As Double) Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
         Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get

@@ -49,25 +49,25 @@ Public Class CChangeCounterWriteSequence
 
         ' Snapshot of DeviceDataB02 as it stood when Execute began; the authentication check in
         ' WriteDeviceInfo compares against it, so it must be taken before WriteDeviceInfo runs.
-        Me.m_BeforeDeviceData = CType(Me.m_targetDevice.DeviceDataB02.Copy, DeviceData)
+        Me.m_BeforeDeviceData = CType(Me.m_targetDevice.DeviceDataB02.Copy, CDeviceData)
         ' Snapshot of DeviceData that WriteDeviceInfo puts back into m_targetDevice.DeviceData
         ' before the writes, so the values sent come from this copy.
-        Me.m_AfterDeviceData = CType(Me.m_targetDevice.DeviceData.Copy, DeviceData)
+        Me.m_AfterDeviceData = CType(Me.m_targetDevice.DeviceData.Copy, CDeviceData)
         Me.m_ExecuteResult = WriteDeviceInfo()
         RaiseEvent NextProgress(100)
 
         If Me.m_ExecuteResult Then
             ' The result starts from the pre-run snapshot, then takes authentication, address and
             ' admin setting from DeviceDataB02 as re-read during the run.
-            Me.m_ResultDevice.DeviceDataB01 = CType(Me.m_BeforeDeviceData.Copy, DeviceData)
-            Me.m_ResultDevice.DeviceData = CType(Me.m_BeforeDeviceData.Copy, DeviceData)
+            Me.m_ResultDevice.DeviceDataB01 = CType(Me.m_BeforeDeviceData.Copy, CDeviceData)
+            Me.m_ResultDevice.DeviceData = CType(Me.m_BeforeDeviceData.Copy, CDeviceData)
             Me.m_ResultDevice.DeviceData.Authentication = CType(Me.m_targetDevice.DeviceDataB02.Authentication.Copy, CAuthentication)
             Me.m_ResultDevice.DeviceData.Address = CType(Me.m_targetDevice.DeviceDataB02.Address.Copy, CAddress)
             Me.m_ResultDevice.DeviceData.DeviceAdminSetting = CType(Me.m_targetDevice.DeviceDataB02.DeviceAdminSetting.Copy, CDeviceAdminSetting)
-            Me.m_ResultDevice.AdminDeviceInfo = CType(Me.m_targetDevice.AdminDeviceInfo.Copy, CAdminDeviceInfo)
+            Me.m_ResultDevice.AdminDeviceInfo = CType(Me.m_targetDevice.AdminDeviceInfo.Copy, CDeviceAdminInfo)
             ' Runs last so DeviceDataB02 of the result carries the three sections copied just
             ' above.
-            Me.m_ResultDevice.DeviceDataB02 = CType(Me.m_ResultDevice.DeviceData.Copy, DeviceData)
+            Me.m_ResultDevice.DeviceDataB02 = CType(Me.m_ResultDevice.DeviceData.Copy, CDeviceData)
         End If
         ' Raised on success and on failure alike; callers read ExecuteResult to tell them apart.
         RaiseEvent TakEnd()
@@ -193,7 +193,7 @@ Public Class CChangeCounterWriteSequence
 
             'カウンタ更新時は機器設定の更新を発生させないように機器構成情報をeMain機器台帳上の物をセットする
             '←カウンタのみの項目以外は、更新しても実質更新を発生させないで正常終了する為(SDK-A900000)
-            Me.m_targetDevice.DeviceData = CType(Me.m_AfterDeviceData.Copy, DeviceData)
+            Me.m_targetDevice.DeviceData = CType(Me.m_AfterDeviceData.Copy, CDeviceData)
 
             RaiseEvent NextProgress(60)
             '------------------------------------
@@ -291,7 +291,7 @@ Public Class CChangeCounterWriteSequence
             End If
 
             'Trackモードがオフ以外ならシンプルTrack用のグループBOXの設定を行う
-            If Not m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode = CAuthSetting.ETrackModeSimple.Off Then
+            If Not m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode = CAuthSetting.ETrackModeSimple.None Then
                 '追加。クライアントコードは引き継がないといけないので、レジストモードBの後に実行する必要あり。
                 If ChangeBoxTypeToGroup(m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList) = False Then
                     LastError = ESDKLIBERROR.BOX_CHANGE_OWNER
@@ -611,7 +611,7 @@ Public Class CChangeCounterWriteSequence
             ' Setting and counter must carry the same ID, or SetTrackCounter would write to the
             ' wrong track.
             oTrackInfoCollection(i).TrackCounter.TrackID = newID
-            oTrackInfoCollection(i).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ChangeValue
+            oTrackInfoCollection(i).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
             oTrackIDLinkTable(oldID) = newID
         Next
     End Sub
@@ -640,7 +640,7 @@ Public Class CChangeCounterWriteSequence
             newNo = (i + 1).ToString()
             oUserInfoCollection(i).AuthUserSetting.AuthNo = newNo
             oUserInfoCollection(i).AuthCounter.AuthNo = newNo
-            oUserInfoCollection(i).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ChangeValue
+            oUserInfoCollection(i).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
         Next
     End Sub
 
@@ -776,7 +776,7 @@ Public Class CChangeCounterWriteSequence
         'ハング対応
     End Sub
 
-    Public ReadOnly Property LogFileName() As String
+    Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
         Get
             ' Before a logger exists the name is an empty string.
             If myLogger Is Nothing Then
@@ -793,9 +793,9 @@ Public Class CChangeCounterWriteSequence
         m_Parent.Enabled = IsEnable
     End Sub
 
-    Public Event NextDevice() Implements IComExecutable.NextDevice
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
-    Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption Implements IComExecutable.BoxDeleteOption
+    Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption
         Set(ByVal value As EUserBoxDeleteOption)
             Me.myBoxDeleteOption = value
         End Set

@@ -64,8 +64,6 @@ Namespace SdkLibV74.ComSequence
 		''' <summary>実行結果</summary>
 		Private m_ExecuteResult As Boolean
 		Private m_Parent As Form
-		''' <summary>デバイス管理情報</summary>
-		Private m_DeviceManagementInfo As CDeviceManagementInfo
 		''' <summary>1000件以上か.</summary>
 		Private m_PackageWriteResult As Boolean = False
 		'1000件以上の場合の残り時間.
@@ -393,14 +391,14 @@ Namespace SdkLibV74.ComSequence
 					If Not m_targetDevice.DeviceData.Authentication.Equals(m_targetDevice.DeviceDataB02.Authentication) Then
 						'認証設定
 						isChanged = True
-						If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag <> EEditFlag.NoEdit Then
-							m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.NoEdit
+						If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag <> EEditFlag.Registered Then
+							m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Registered
 						End If
 					End If
 
 					If Not isChanged Then
 						For intCount As Integer = 0 To m_targetDevice.DeviceData.Authentication.UserCollection.Count - 1
-							If m_targetDevice.DeviceData.Authentication.UserCollection(intCount).EditFlag = EEditFlag.SetAtNextApplying Then
+							If m_targetDevice.DeviceData.Authentication.UserCollection(intCount).EditFlag = EEditFlag.Deleted Then
 								'ユーザー情報管理
 								isChanged = True
 							End If
@@ -409,7 +407,7 @@ Namespace SdkLibV74.ComSequence
 
 					If Not isChanged Then
 						For intCount As Integer = 0 To m_targetDevice.DeviceData.Authentication.TrackCollection.Count - 1
-							If m_targetDevice.DeviceData.Authentication.TrackCollection(intCount).EditFlag = EEditFlag.SetAtNextApplying Then
+							If m_targetDevice.DeviceData.Authentication.TrackCollection(intCount).EditFlag = EEditFlag.Deleted Then
 								'部門管理
 								isChanged = True
 							End If
@@ -432,14 +430,14 @@ Namespace SdkLibV74.ComSequence
 					If m_targetDevice.IsVLANEnable Then
 						If Not m_targetDevice.DeviceDataVLAN.Authentication.Equals(m_targetDevice.DeviceDataB02VLAN.Authentication) Then
 							isChangedVLAN = True
-							If m_targetDevice.DeviceDataVLAN.Authentication.AuthSetting.EditFlag <> EEditFlag.NoEdit Then
-								m_targetDevice.DeviceDataVLAN.Authentication.AuthSetting.EditFlag = EEditFlag.NoEdit
+							If m_targetDevice.DeviceDataVLAN.Authentication.AuthSetting.EditFlag <> EEditFlag.Registered Then
+								m_targetDevice.DeviceDataVLAN.Authentication.AuthSetting.EditFlag = EEditFlag.Registered
 							End If
 						End If
 
 						If Not isChangedVLAN Then
 							For intCount As Integer = 0 To m_targetDevice.DeviceDataVLAN.Authentication.UserCollection.Count - 1
-								If m_targetDevice.DeviceDataVLAN.Authentication.UserCollection(intCount).EditFlag = EEditFlag.SetAtNextApplying Then
+								If m_targetDevice.DeviceDataVLAN.Authentication.UserCollection(intCount).EditFlag = EEditFlag.Deleted Then
 									isChangedVLAN = True
 								End If
 							Next
@@ -597,7 +595,7 @@ Namespace SdkLibV74.ComSequence
 
 				If isChanged = False Then
 					For intCount As Integer = 0 To m_targetDevice.DeviceData.Authentication.UserCollection.Count - 1
-						If (m_targetDevice.DeviceData.Authentication.UserCollection(intCount).EditFlag = EEditFlag.SetAtNextApplying) Then
+						If (m_targetDevice.DeviceData.Authentication.UserCollection(intCount).EditFlag = EEditFlag.Deleted) Then
 							'ユーザー情報管理
 							isChanged = True
 							Exit For
@@ -607,7 +605,7 @@ Namespace SdkLibV74.ComSequence
 
 				If isChanged = False Then
 					For intCount As Integer = 0 To m_targetDevice.DeviceData.Authentication.TrackCollection.Count - 1
-						If (m_targetDevice.DeviceData.Authentication.TrackCollection(intCount).EditFlag = EEditFlag.SetAtNextApplying) Then
+						If (m_targetDevice.DeviceData.Authentication.TrackCollection(intCount).EditFlag = EEditFlag.Deleted) Then
 							'部門管理
 							isChanged = True
 							Exit For
@@ -647,7 +645,7 @@ Namespace SdkLibV74.ComSequence
 
 					If isChanged = False Then
 						For intCount As Integer = 0 To m_targetDevice.DeviceDataVLAN.Authentication.UserCollection.Count - 1
-							If (m_targetDevice.DeviceDataVLAN.Authentication.UserCollection(intCount).EditFlag = EEditFlag.SetAtNextApplying) Then
+							If (m_targetDevice.DeviceDataVLAN.Authentication.UserCollection(intCount).EditFlag = EEditFlag.Deleted) Then
 								'ユーザー情報管理
 								isChanged = True
 								Exit For
@@ -657,7 +655,7 @@ Namespace SdkLibV74.ComSequence
 
 					If isChanged = False Then
 						For intCount As Integer = 0 To m_targetDevice.DeviceDataVLAN.Authentication.TrackCollection.Count - 1
-							If (m_targetDevice.DeviceDataVLAN.Authentication.TrackCollection(intCount).EditFlag = EEditFlag.SetAtNextApplying) Then
+							If (m_targetDevice.DeviceDataVLAN.Authentication.TrackCollection(intCount).EditFlag = EEditFlag.Deleted) Then
 								'部門管理
 								isChanged = True
 								Exit For
@@ -727,7 +725,7 @@ Namespace SdkLibV74.ComSequence
 		''' <value></value>
 		''' <returns></returns>
 		''' <remarks></remarks>
-		Public Property Device() As CDevice
+		Public Property Device() As CDevice Implements IComExecutable.Device
 			Get
 				Return m_ResultDevice
 			End Get
@@ -742,7 +740,7 @@ Namespace SdkLibV74.ComSequence
 		''' <value></value>
 		''' <returns></returns>
 		''' <remarks></remarks>
-		Public ReadOnly Property ExecuteResult() As Boolean
+		Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
 			Get
 				Return m_ExecuteResult
 			End Get
@@ -754,7 +752,7 @@ Namespace SdkLibV74.ComSequence
 		''' <value></value>
 		''' <returns></returns>
 		''' <remarks></remarks>
-		Public Property LastSdkErrorInfo() As Integer
+		Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
 			Get
 				' Returns −1 when no fault has been received. CInt throws when faultcode is not
 				' numeric.
@@ -777,7 +775,7 @@ Namespace SdkLibV74.ComSequence
 		''' <value></value>
 		''' <returns></returns>
 		''' <remarks></remarks>
-		Public Property LastErrorInfo() As ESDKLIBERROR
+		Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
 			Get
 				Return (MyBase.m_LastError)
 			End Get
@@ -791,7 +789,7 @@ Namespace SdkLibV74.ComSequence
 		''' <value></value>
 		''' <returns></returns>
 		''' <remarks></remarks>
-		Public Property LastOpenAPIErrorDetail() As String
+		Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
 			Get
 				If m_Fault Is Nothing Then
 					' A single space stands for no fault here.
@@ -810,7 +808,7 @@ Namespace SdkLibV74.ComSequence
 		''' <value></value>
 		''' <returns></returns>
 		''' <remarks></remarks>
-		Public Property Parent() As Form
+		Public Property Parent() As Form Implements IComExecutable.Parent
 			Get
 				Return m_Parent
 			End Get
@@ -905,7 +903,7 @@ Namespace SdkLibV74.ComSequence
 		''' <value></value>
 		''' <returns></returns>
 		''' <remarks></remarks>
-		Public ReadOnly Property LogFileName() As String
+		Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
 			Get
 				' Returns an empty string when no logger exists.
 				If (myLogger Is Nothing) Then
@@ -951,8 +949,8 @@ Namespace SdkLibV74.ComSequence
 
 			' The mode check applies only when the device's simple authentication mode or simple
 			' track mode is other than No_Select.
-			If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.No_Select OrElse _
-			  m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.No_Select Then
+			If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.None OrElse _
+			  m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
 				'デバイスの認証関連の情報と、アップロードしたい認証関連の認証方式の情報が異なっている場合、以降の処理を中断する。
 				If (Not m_targetDevice.DeviceData.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(m_targetDevice.DeviceDataB02.Authentication.AuthSetting)) Then
 					LastError = ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE
@@ -1035,7 +1033,7 @@ Namespace SdkLibV74.ComSequence
 				listComRegist = CAuthDataUtility.CreateRegistUserListOmitIcCard(m_targetDevice, False) ' 0. Regist Public Box Group & User Setting
 
 				'WS用 RegistAuthSettingより前に挿入
-				If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.NoEdit Then
+				If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Registered Then
 					'認証設定の書込み処理が必要な場合は、書込んでも良いか、ユーザーに問い合わせる
 					If (WriteDevicePermanentSetting_Authentication() = False) Then
 						LastError = ESDKLIBERROR.SET_AUTHSETTING
@@ -1234,7 +1232,7 @@ Namespace SdkLibV74.ComSequence
 			End If
 
 			'ユーザー認証が使用されている状況で認証方式が変更されている場合、書込み処理を行わない
-			If m_targetDevice.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.No_Select Then
+			If m_targetDevice.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.None Then
 				If (Not m_targetDevice.DeviceDataVLAN.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(m_targetDevice.DeviceDataB02VLAN.Authentication.AuthSetting)) Then
 					LastError = ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE
 					Return False
@@ -1297,7 +1295,7 @@ Namespace SdkLibV74.ComSequence
 				'いったん外部のユーザー登録をする(ICカードのみ遅延登録)
 				listComRegist = CAuthDataUtility.CreateRegistUserListOmitIcCard(m_targetDevice, True)
 
-				If m_targetDevice.DeviceDataVLAN.Authentication.AuthSetting.EditFlag = EEditFlag.NoEdit Then
+				If m_targetDevice.DeviceDataVLAN.Authentication.AuthSetting.EditFlag = EEditFlag.Registered Then
 					'認証設定の書込み処理が必要な場合は、書込んでも良いか、ユーザーに問い合わせる
 					If (WriteDevicePermanentSetting_AuthenticationVLAN() = False) Then
 						LastError = ESDKLIBERROR.SET_AUTHSETTING
@@ -1420,7 +1418,7 @@ Namespace SdkLibV74.ComSequence
 					track = trackList.ItemByTrackID(Convert.ToInt32(user.AuthUserSetting.TrackID))
 				End If
 
-				If track Is Nothing OrElse track.EditFlag = EEditFlag.SetAtNextApplying Then
+				If track Is Nothing OrElse track.EditFlag = EEditFlag.Deleted Then
 					user.AuthUserSetting.TrackName = ""
 					user.AuthUserSetting.TrackID = ""
 				End If
@@ -2297,7 +2295,7 @@ Namespace SdkLibV74.ComSequence
 							' Received All Package Data
 							m_ReceivedRptCallback = True
 
-							If (deviceSetPackageData.ResultInfo.Result = EResultInfoResult.OK) Then
+							If (deviceSetPackageData.ResultInfo.Result = CResultInfo.ResultEnum.Success) Then
 								m_PackageWriteResult = m_PackageWriteResult And isResult
 							Else
 								m_PackageWriteResult = False
@@ -2305,7 +2303,7 @@ Namespace SdkLibV74.ComSequence
 						Else
 
 							' Get Result of Execute Command
-							If (deviceSetPackageData.ResultInfo.Result = EResultInfoResult.OK) Then
+							If (deviceSetPackageData.ResultInfo.Result = CResultInfo.ResultEnum.Success) Then
 								isSuccess = True
 							Else
 								isSuccess = False
@@ -2811,8 +2809,8 @@ Namespace SdkLibV74.ComSequence
 				Return False
 			End If
 
-			If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.No_Select OrElse _
-			  m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.No_Select Then
+			If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.None OrElse _
+			  m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
 
 				'ユーザー認証が使用されている状況で認証方式が変更されている場合、書込み処理を行わない
 				If (Not m_targetDevice.DeviceData.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(m_targetDevice.DeviceDataB02.Authentication.AuthSetting)) Then
@@ -2908,7 +2906,7 @@ Namespace SdkLibV74.ComSequence
 				listTrackDelete = CAuthDataUtility.CreateDeleteTrackList(m_targetDevice)
 				' 1-Start***********************************************************
 
-				If (m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.NoEdit) Then
+				If (m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Registered) Then
 					'認証設定の書込み処理が必要な場合は、書込んでも良いか、ユーザーに問い合わせる
 					If (WriteDevicePermanentSetting_Authentication() = False) Then
 						LastError = ESDKLIBERROR.SET_AUTHSETTING
@@ -3113,7 +3111,7 @@ Namespace SdkLibV74.ComSequence
 			End If
 
 			'ユーザー認証が使用されている状況で認証方式が変更されている場合、書込み処理を行わない
-			If m_targetDevice.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.No_Select Then
+			If m_targetDevice.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.None Then
 				If (Not m_targetDevice.DeviceDataVLAN.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(m_targetDevice.DeviceDataB02VLAN.Authentication.AuthSetting)) Then
 					LastError = ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE
 					Return False
@@ -3187,7 +3185,7 @@ Namespace SdkLibV74.ComSequence
 				listComDelete = CAuthDataUtility.CreateDeleteUserList(m_targetDevice, True)
 				' 1-Start***********************************************************
 
-				If (m_targetDevice.DeviceDataVLAN.Authentication.AuthSetting.EditFlag = EEditFlag.NoEdit) Then
+				If (m_targetDevice.DeviceDataVLAN.Authentication.AuthSetting.EditFlag = EEditFlag.Registered) Then
 					'認証設定の書込み処理が必要な場合は、書込んでも良いか、ユーザーに問い合わせる
 					If (WriteDevicePermanentSetting_AuthenticationVLAN() = False) Then
 						LastError = ESDKLIBERROR.SET_AUTHSETTING

@@ -109,7 +109,7 @@ Public Class CDeviceRestartSequence
         End Set
     End Property
     ''' <summary>OpenAPIエラー情報</summary>
-    Public Property LastSdkErrorInfo() As Integer
+    Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
         Get
             If m_Fault IsNot Nothing Then
                 Return CInt(m_Fault.faultcode)

@@ -157,21 +157,21 @@ Public Class CLocalFileConctol
                     oAbbr.AbbrNo = i.ToString("D3")
                     ' Every slot starts empty with Nop, so the file always holds the full fixed
                     ' set of numbered slots.
-                    oAbbr.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Nop
+                    oAbbr.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                     .AbbrCollection.Add(oAbbr.Copy)
                 Next
                 For i As Integer = 1 To 100
                     oGroupAbbr = New DataObjectV74.Device.Address.CGroupAbbr
                     oGroupAbbr.GroupAbbrNo = i.ToString("D3")
-                    oGroupAbbr.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Nop
+                    oGroupAbbr.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                     .GroupAbbrCollection.Add(oGroupAbbr.Copy)
                 Next
                 For i As Integer = 1 To 400
                     oProgramKey = New DataObjectV74.Device.Address.CProgramKey
                     oProgramKey.KeyNo = i.ToString("D3")
-                    oProgramKey.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Nop
+                    oProgramKey.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                     .ProgramKeyCollection.Add(oProgramKey.Copy)
                 Next
@@ -246,13 +246,13 @@ Public Class CLocalFileConctol
                 _AbbrData = _Device.DeviceData.Address.AbbrCollection.Item(_index)
                 Dim _EditFlag As DataObjectV74.Device.Common.CEnumDefine.EEditFlag = _AbbrData.EditFlag
                 Select Case _EditFlag
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None, _
-                         DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
                         _AbbrData.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
                         _AbbrData = New DataObjectV74.Device.Address.CAbbr With {
                             .AbbrNo = _AbbrData.AbbrNo,
-                            .EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Nop}
+                            .EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered}
                 End Select
                 ' The write-back is needed because the Delete case puts a new object in the slot.
                 _Device.DeviceData.Address.AbbrCollection.Item(_index) = _AbbrData
@@ -263,13 +263,13 @@ Public Class CLocalFileConctol
                 _GroupAbbrData = _Device.DeviceData.Address.GroupAbbrCollection.Item(_index)
                 Dim _EditFlag As DataObjectV74.Device.Common.CEnumDefine.EEditFlag = _GroupAbbrData.EditFlag
                 Select Case _EditFlag
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None, _
-                         DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
                         _GroupAbbrData.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
                         _GroupAbbrData = New DataObjectV74.Device.Address.CGroupAbbr With {
                             .GroupAbbrNo = _GroupAbbrData.GroupAbbrNo,
-                            .EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Nop}
+                            .EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered}
                 End Select
                 _Device.DeviceData.Address.GroupAbbrCollection.Item(_index) = _GroupAbbrData
             Next
@@ -279,13 +279,13 @@ Public Class CLocalFileConctol
                 _ProgramKeyData = _Device.DeviceData.Address.ProgramKeyCollection.Item(_index)
                 Dim _EditFlag As DataObjectV74.Device.Common.CEnumDefine.EEditFlag = _ProgramKeyData.EditFlag
                 Select Case _EditFlag
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None, _
-                         DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
                         _ProgramKeyData.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
                         _ProgramKeyData = New DataObjectV74.Device.Address.CProgramKey With {
                             .KeyNo = _ProgramKeyData.KeyNo,
-                            .EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Nop}
+                            .EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered}
                 End Select
                 _Device.DeviceData.Address.ProgramKeyCollection.Item(_index) = _ProgramKeyData
             Next
@@ -297,8 +297,8 @@ Public Class CLocalFileConctol
                 _UserData = _Device.DeviceData.Authentication.UserCollection.Item(_index)
                 Dim _EditFlag As DataObjectV74.Device.Common.CEnumDefine.EEditFlag = _UserData.EditFlag
                 Select Case _EditFlag
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None, _
-                         DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, _
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, _
                          DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         _UserData.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -311,7 +311,7 @@ Public Class CLocalFileConctol
                 _UserData = _Device.DeviceData.Authentication.UserCollection.Item(_index)
                 Dim _EditFlag As DataObjectV74.Device.Common.CEnumDefine.EEditFlag = _UserData.EditFlag
                 Select Case _EditFlag
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
                         _Device.DeviceData.Authentication.UserCollection.RemoveAt(_index)
                 End Select
             Next
@@ -333,8 +333,8 @@ Public Class CLocalFileConctol
                 _dataTrackData = _Device.DeviceData.Authentication.TrackCollection.Item(_index)
                 Dim _EditFlag As DataObjectV74.Device.Common.CEnumDefine.EEditFlag = _dataTrackData.EditFlag
                 Select Case _EditFlag
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None, _
-                         DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, _
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, _
                          DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         _dataTrackData.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -347,7 +347,7 @@ Public Class CLocalFileConctol
                 _dataTrackData = _Device.DeviceData.Authentication.TrackCollection.Item(_index)
                 Dim _EditFlag As DataObjectV74.Device.Common.CEnumDefine.EEditFlag = _dataTrackData.EditFlag
                 Select Case _EditFlag
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
                         _Device.DeviceData.Authentication.TrackCollection.RemoveAt(_index)
                 End Select
             Next

@@ -14,10 +14,6 @@ Namespace SdkLibV74.ComSequence
     Partial Public MustInherit Class CSdkSequence
 
 #Region "Member"
-        <CLSCompliant(False)>
-        Protected m_Req As AppRequest
-        <CLSCompliant(False)>
-        Protected m_OapVersion As ExVersion
 
 #End Region
 
@@ -382,7 +378,7 @@ Namespace SdkLibV74.ComSequence
                     cur_user = _UserInfoCollection.Item(_index)
                     ' Only users marked Additional are sent. Any other entry is skipped without a
                     ' log line. A collection with no Additional users still returns True.
-                    If cur_user.EditFlag = CEnumDefine.EEditFlag.Additional Then
+                    If cur_user.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         ' New users are sent with AuthNo "0". On Ack it is replaced by the number
                         ' the device returns. On failure it stays "0". Either way the caller's
                         ' CUserInfo objects are changed in place.

@@ -71,8 +71,8 @@ Partial Public MustInherit Class CSdkSequence
                 ' A user is sent only when it is new and has auth data, or when it is unchanged
                 ' but its auth data differs from the B02 copy. Any other edit flag is skipped.
                 ' These users are not counted and are not failures.
-                If (userInfo.EditFlag = EEditFlag.NewItem And userInfo.UserAuthData.AuthData IsNot Nothing) OrElse _
-                    (userInfo.EditFlag = EEditFlag.NoChange And userInfo.UserAuthData.AuthData IsNot Nothing And userInfo.UserAuthData.AuthData <> userInfoB02.UserAuthData.AuthData) Then
+                If (userInfo.EditFlag = EEditFlag.Appended And userInfo.UserAuthData.AuthData IsNot Nothing) OrElse _
+                    (userInfo.EditFlag = EEditFlag.Registered And userInfo.UserAuthData.AuthData IsNot Nothing And userInfo.UserAuthData.AuthData <> userInfoB02.UserAuthData.AuthData) Then
 
 
                     adt = ""
@@ -398,8 +398,8 @@ Partial Public MustInherit Class CSdkSequence
 
                 ' Only NewItem and NoChange photos are written. Every other edit flag is skipped
                 ' without a progress event.
-                If editFlag <> EEditFlag.NoChange AndAlso _
-                    editFlag <> EEditFlag.NewItem Then
+                If editFlag <> EEditFlag.Registered AndAlso _
+                    editFlag <> EEditFlag.Appended Then
                     Continue For
                 End If
 
@@ -503,7 +503,7 @@ Partial Public MustInherit Class CSdkSequence
             ' always sent. No progress events are raised in this loop.
             For idx As Integer = 0 To m_targetDevice.DeviceData.Address.ProgramKeyCollection.Count - 1
                 progKey = m_targetDevice.DeviceData.Address.ProgramKeyCollection.Item(idx)
-                If ((progKey.EditFlag = EEditFlag.NewItem) OrElse (progKey.EditFlag = EEditFlag.NoChange)) Then
+                If ((progKey.EditFlag = EEditFlag.Appended) OrElse (progKey.EditFlag = EEditFlag.Registered)) Then
 
                     'プログラムキー無効やSmime無効などの設定オフのときには証明書を登録できないので送らない
                     certData = progKey.SendConfiguration.AddressInfo.CertificationData
@@ -642,11 +642,11 @@ Partial Public MustInherit Class CSdkSequence
                         adt = "CardAuth"
                     Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                         adt = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.FcfStorage
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         adt = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.HidOrbGeneric
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
                         adt = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampusNewCode
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                         adt = "CardAuth"
                     Case CAuthDeviceSetting.AuthDataTypeEnum.Android
                         adt = "CardAuth"

@@ -17,11 +17,7 @@ Namespace SdkLibV74.ComSequence
 
 #Region "Protected Member"
 
-        <CLSCompliant(False)>
-        Protected m_Req As OpenAPISDK.BaseLayer.AppRequest.AppRequest
 
-        <CLSCompliant(False)>
-        Protected m_OapVersion As OpenAPISDK.BaseLayer.DataModels.ExVersion
 
         ''' <summary>
         ''' Uploads the users' authentication data as one CSV package. It returns True without
@@ -71,7 +67,7 @@ Namespace SdkLibV74.ComSequence
                 Select Case AuthDataType
                     Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         pkgRequest.RequestItem = CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.CardBio
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                         ' This returns inside Try, so Finally still runs, and nothing is sent for
                         ' CardBio.
                         Return True
@@ -641,7 +637,7 @@ Namespace SdkLibV74.ComSequence
                     _trackInfo = _TrackInfoCollection.Item(i)
 
                     '更新のみ書き込み
-                    If _trackInfo.EditFlag <> CEnumDefine.EEditFlag.Update Then
+                    If _trackInfo.EditFlag <> CEnumDefine.EEditFlag.Modified Then
                         Continue For
                     End If
 

@@ -7,13 +7,7 @@ Namespace SdkLibV74.ComSequence
     Partial Public MustInherit Class CSdkSequence
 
 
-        '操作対象布のデバイス情報
-        <CLSCompliant(False)>
-        Protected m_Req As OpenAPISDK.BaseLayer.AppRequest.AppRequest
 
-        ''' <summary>OAP Version</summary>
-        <CLSCompliant(False)>
-        Protected m_OapVersion As OpenAPISDK.BaseLayer.DataModels.ExVersion
 
 
 
@@ -59,7 +53,7 @@ Namespace SdkLibV74.ComSequence
                 For trackCount As Integer = 0 To _TrackInfoCollection.Count - 1
                     trackInfo = _TrackInfoCollection.Item(trackCount)
                     'Append only
-                    If trackInfo.EditFlag <> DataObjectV74.Device.Common.CEnumDefine.EEditFlag.append_only Then Continue For
+                    If trackInfo.EditFlag <> DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended Then Continue For
 
                     ' Raised only for append entries, since the filter runs first.
                     RaiseEvent NowExcutingStatus(trackResultMsg & (trackCount + 1) & trackCountMsg)
@@ -91,9 +85,9 @@ Namespace SdkLibV74.ComSequence
                         Catch ex As Exception
 
                         End Try
-                        Dim resultDetailFault As Data.CElmResPrtResultFault
+                        Dim resultDetailFault As String
                         If m_Fault IsNot Nothing Then
-                            resultDetailFault = m_Fault.detail.Result.ErrorDetails()
+                            resultDetailFault = m_Fault.detail.Result.ErrorDetails
                         End If
                         If bPasswordOnly Then
                             Me.log("RegistTrackSetting", False, trackInfo.TrackSetting.TrackPassword)
@@ -389,9 +383,9 @@ Namespace SdkLibV74.ComSequence
                         Catch ex As Exception
 
                         End Try
-                        Dim resultDetailFault As Data.CElmResPrtResultFault
+                        Dim resultDetailFault As String
                         If m_Fault IsNot Nothing Then
-                            resultDetailFault = m_Fault.detail.Result.ErrorDetails()
+                            resultDetailFault = m_Fault.detail.Result.ErrorDetails
                         End If
                         Me.log("RegistAbbr", False, abbr.Name)
                         ' Stops at the first rejected entry. Entries already registered stay on
@@ -439,7 +433,7 @@ Namespace SdkLibV74.ComSequence
                     abbr = abbrList.Item(abbrCount)
 
 
-                    If abbr.EditFlag <> DataObjectV74.Device.Common.CEnumDefine.EEditFlag.append_only Then
+                    If abbr.EditFlag <> DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended Then
                         Continue For
                     End If
                     If (isSupportedSendMode(abbr)) Then
@@ -482,9 +476,9 @@ Namespace SdkLibV74.ComSequence
                             Catch ex As Exception
 
                             End Try
-                            Dim resultDetailFault As Data.CElmResPrtResultFault
+                            Dim resultDetailFault As String
                             If m_Fault IsNot Nothing Then
-                                resultDetailFault = m_Fault.detail.Result.ErrorDetails()
+                                resultDetailFault = m_Fault.detail.Result.ErrorDetails
                             End If
                             Me.log("RegistAbbr", False, abbr.Name)
                             Return False

@@ -23,10 +23,6 @@ Namespace SdkLibV74.ComSequence
     Partial Public MustInherit Class CSdkSequence
 
 #Region "Protected Variables"
-        <CLSCompliant(False)>
-        Protected m_Req As AppRequest.AppRequest
-        <CLSCompliant(False)>
-        Protected m_OapVersion As OpenAPISDK.BaseLayer.DataModels.ExVersion
         ''' <summary>
         ''' Fixed file ID for the request built in WriteStartByPackage. Data packages take their IDs
         ''' from the m_FileID counter instead.
@@ -419,7 +415,7 @@ Namespace SdkLibV74.ComSequence
                     eachData = CType(grpList(aIndex), CGroupAbbr)
                     ' Only entries whose EditFlag is DEFAULT are sent. Entries with any other flag
                     ' are skipped without a request or a log line.
-                    If CEnumDefine.EEditFlag.DEFAULT = eachData.EditFlag Then
+                    If CEnumDefine.EEditFlag.Registered = eachData.EditFlag Then
                         count = count + 1
                         grpMessage = grpMessage.Replace("<SendGroup />", "")
                         ' The group XML is rebuilt from the entry on every pass, so whatever the
@@ -456,7 +452,7 @@ Namespace SdkLibV74.ComSequence
                             Catch ex As Exception
                             End Try
 
-                            Dim errDetail As CErrorDetails
+                            Dim errDetail As String
                             If Not (Me.m_Fault Is Nothing) Then
                                 errDetail = Me.m_Fault.detail.Result.ErrorDetails
                             End If
@@ -538,7 +534,7 @@ Namespace SdkLibV74.ComSequence
                         Catch ex As Exception
                         End Try
 
-                        Dim errDetail As CErrorDetails
+                        Dim errDetail As String
                         If Not (Me.m_Fault Is Nothing) Then
                             errDetail = Me.m_Fault.detail.Result.ErrorDetails
                         End If

@@ -27,10 +27,6 @@ Partial Public MustInherit Class CSdkSequence
 
 #Region " Member "
 
-    <CLSCompliant(False)>
-    Protected m_Req As OpenAPISDK.BaseLayer.AppRequest.AppRequest
-    <CLSCompliant(False)>
-    Protected m_OapVersion As OpenAPISDK.BaseLayer.DataModels.ExVersion
 
 #End Region
 
@@ -110,7 +106,7 @@ Partial Public MustInherit Class CSdkSequence
                 Else
                     Try
                         m_Fault = CMessageUtility.GetFault(recvdata, m_MessageNamespace)
-                        Dim err As CDeviceManagementInfo.ApiError = GetOpenApiError()
+                        Dim err As Boolean = GetOpenApiError()
 
                         If (m_Fault IsNot Nothing) Then
                             Dim errCode As String = m_Fault.detail.Result.ErrorDetails
@@ -157,7 +153,7 @@ Partial Public MustInherit Class CSdkSequence
                 pg = pgList.Item(count)
                 ' Only keys flagged Update are sent. Added and unchanged keys are skipped, and an
                 ' empty or all-unchanged list sends nothing.
-                If pg.EditFlag = EEditFlag.Update Then
+                If pg.EditFlag = EEditFlag.Modified Then
                     editCount += 1
                     ' Create [ProgramKey]-part message.
                     pgMsg = CMessageUtility.GetProgramKeyMessage(pg, m_MessageNamespace, mactFlg)
@@ -177,7 +173,7 @@ Partial Public MustInherit Class CSdkSequence
                     Else
                         Try
                             m_Fault = CMessageUtility.GetFault(recvData, m_MessageNamespace)
-                            Dim err As CDeviceManagementInfo.ApiError = GetOpenApiError()
+                            Dim err As Boolean = GetOpenApiError()
 
                             If (m_Fault IsNot Nothing) Then
                                 Dim errCode As String = m_Fault.detail.Result.ErrorDetails
@@ -413,7 +409,7 @@ Partial Public MustInherit Class CSdkSequence
 
                 ' Only newly added entries that send to a box get a public box. Existing and
                 ' changed entries are left alone.
-                If (abbr.EditFlag = EEditFlag.Add AndAlso abbr.IsSendModeTypeBox) Then
+                If (abbr.EditFlag = EEditFlag.Appended AndAlso abbr.IsSendModeTypeBox) Then
 
                     ' Progress moves by dProgressValue once for each box-mode entry being added,
                     ' whether or not the request then succeeds.
@@ -459,7 +455,7 @@ Partial Public MustInherit Class CSdkSequence
                         ' Terminate abnormally if NACK is notified as the result of request.
                         Try
                             m_Fault = CMessageUtility.GetFault(recvdata, m_MessageNamespace)
-                            Dim err As CDeviceManagementInfo.ApiError = GetOpenApiError()
+                            Dim err As Boolean = GetOpenApiError()
                             If (m_Fault IsNot Nothing) Then
                                 Dim errCode As String = m_Fault.detail.Result.ErrorDetails
                             End If
@@ -504,7 +500,7 @@ Partial Public MustInherit Class CSdkSequence
             For Each ob As CAbbr In m_targetDevice.DeviceDataB02.Address.AbbrCollection
                 ' Only entries with no pending edit are checked. The flags are set to True and
                 ' never reset to False here, so a link found earlier stays set.
-                If ob.EditFlag = EEditFlag.None Then
+                If ob.EditFlag = EEditFlag.Registered Then
                     If tsi.IsLinkedToAbbr(ob.AbbrNo) Then
                         ob.IsLinkedToTsi = True
                     End If
@@ -528,7 +524,7 @@ Partial Public MustInherit Class CSdkSequence
     ''' <returns>True if conflicting or False if not.</returns>
     Protected Function IsConflictPrinterJobModeAndTrackMode() As Boolean
         ' Condition: Printer Job Mode is enabled and Track Mode is enabled
-        If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CAuthSetting.EAuthModeSimple.Track Then
+        If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount Then
             'Mode = Track
             If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.TrackMode.IsWithUserAuthentication Then
                 'Track + UserAuth

@@ -35,12 +35,6 @@ Namespace SdkLibV74.ComSequence
         '/ </summary>
         '/ <remarks></remarks>
 
-        '/ <summary>
-        '/ OpenAPIリクエスト
-        '/ </summary>
-        '/ <remarks></remarks>
-        <CLSCompliant(False)>
-        Protected m_Req As AppRequest
 
         '/ <summary>
         '/ OpenAPIレスポンス

@@ -21,8 +21,6 @@ Partial Public MustInherit Class CSdkSequence
 
 #Region "Protected member"
 
-    <CLSCompliant(False)>
-    Protected m_Req As Global.DRADEVIO.OpenAPISDK.BaseLayer.AppRequest.AppRequest
 
 #End Region
 

@@ -29,10 +29,6 @@ Imports ICSharpCode
 Namespace SdkLibV74.ComSequence
 Partial Public MustInherit Class CSdkSequence
 #Region "Member"
-    <CLSCompliant(False)>
-    Protected m_Req As AppRequest
-    <CLSCompliant(False)>
-    Protected m_OapVersion As ExVersion
 
 #End Region
 

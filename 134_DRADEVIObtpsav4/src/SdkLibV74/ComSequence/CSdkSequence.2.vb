@@ -18,16 +18,8 @@ Imports sdkutil = DRADEVIO.bt.psa.v4.SdkLibV74.SDKUtility
 Namespace SdkLibV74.ComSequence
     Partial Public MustInherit Class CSdkSequence
 
-        ''' <summary>
-        ''' Created by InitAppReq. Every request method below sends through it, so InitAppReq must
-        ''' succeed before Login or any later call.
-        ''' </summary>
-        <CLSCompliant(False)> Protected m_Req As DRADEVIO.OpenAPISDK.BaseLayer.AppRequest.AppRequest
 
-        <CLSCompliant(False)> Protected m_OapVersion As DataModels.ExVersion
 
-        'OpenAPISDKのログ
-        <CLSCompliant(False)> Protected m_OpenApiLog As LoggingToFile
 
         Public ReadOnly Property Result() As Boolean
             Get

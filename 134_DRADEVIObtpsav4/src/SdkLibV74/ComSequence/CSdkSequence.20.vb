@@ -10,8 +10,6 @@ Imports DRADEVIO.OpenAPISDK.BaseLayer.AppRequest
 Namespace SdkLibV74.ComSequence
 Partial Public MustInherit Class CSdkSequence
 
-	<CLSCompliant(False)>
-	Protected m_Req As AppRequest
 
 #Region "API SEQUENCES"
 #Region "Authentication"

@@ -13,11 +13,6 @@ Partial Public MustInherit Class CSdkSequence
 #End Region
 
 #Region "Member"
-    ''' <summary>
-    ''' Requestオブジェクト
-    ''' </summary>
-    <CLSCompliant(False)>
-    Protected m_Req As DRADEVIO.OpenAPISDK.BaseLayer.AppRequest.AppRequest
 
 
 #End Region

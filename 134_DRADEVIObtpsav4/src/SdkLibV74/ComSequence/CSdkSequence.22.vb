@@ -21,8 +21,6 @@ Namespace SdkLibV74.ComSequence
 	Partial Public MustInherit Class CSdkSequence
 
 #Region "Local variable"
-		<CLSCompliant(False)>
-		Protected m_Req As AppRequest
 
 #End Region
 
@@ -489,8 +487,8 @@ Namespace SdkLibV74.ComSequence
 			Dim retType As CAuthDeviceSetting.AuthDataTypeEnum = CAuthDeviceSetting.AuthDataTypeEnum.none
 
 			' A device set to card always yields card, whatever the user's own type is.
-			If oDeviceType = CAuthDeviceSetting.AuthDataTypeEnum.card Then
-				Return CAuthDeviceSetting.AuthDataTypeEnum.card
+			If oDeviceType = CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType Then
+				Return CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
 			End If
 
 			' Several types map to a setting with another name, for example specialfunc to drv,
@@ -498,39 +496,39 @@ Namespace SdkLibV74.ComSequence
 			' usbfunc_print.
 			Select Case oUserDeviceType
 				' SPIカード
-				Case CUserAuthData.AuthDataTypeEnum.card
-					retType = CAuthDeviceSetting.AuthDataTypeEnum.card
+				Case CUserAuthData.AuthDataTypeEnum.ExtraCardType
+					retType = CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
 				' Felica
-				Case CUserAuthData.AuthDataTypeEnum.nfc_felica
-					retType = CAuthDeviceSetting.AuthDataTypeEnum.nfc_felica
+				Case CUserAuthData.AuthDataTypeEnum.Felica
+					retType = CAuthDeviceSetting.AuthDataTypeEnum.Felica
 				' Mifare
-				Case CUserAuthData.AuthDataTypeEnum.nfc_mifare
-					retType = CAuthDeviceSetting.AuthDataTypeEnum.nfc_mifare
+				Case CUserAuthData.AuthDataTypeEnum.Mifare
+					retType = CAuthDeviceSetting.AuthDataTypeEnum.Mifare
 				' バーコードリーダ
-				Case CUserAuthData.AuthDataTypeEnum.barcodereader
-					retType = CAuthDeviceSetting.AuthDataTypeEnum.barcodereader
+				Case CUserAuthData.AuthDataTypeEnum.ExtraCardType
+					retType = CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
 				' USBキーボード
-				Case CUserAuthData.AuthDataTypeEnum.usbkeyboard
-					retType = CAuthDeviceSetting.AuthDataTypeEnum.usbkeyboard
+				Case CUserAuthData.AuthDataTypeEnum.ExtraCardType
+					retType = CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
 				'Special
-				Case CUserAuthData.AuthDataTypeEnum.specialfunc
-					retType = CAuthDeviceSetting.AuthDataTypeEnum.drv
-				Case CUserAuthData.AuthDataTypeEnum.biometrics
-					retType = CAuthDeviceSetting.AuthDataTypeEnum.biometrics
-				Case CUserAuthData.AuthDataTypeEnum.nfc_smartpass_dual
-					retType = CAuthDeviceSetting.AuthDataTypeEnum.account_imagequalifier
-				Case CUserAuthData.AuthDataTypeEnum.cac
-					retType = CAuthDeviceSetting.AuthDataTypeEnum.cac
-				Case CUserAuthData.AuthDataTypeEnum.nfc_smartpass_single
-					retType = CAuthDeviceSetting.AuthDataTypeEnum.nfc_smartpass_single
-				Case CUserAuthData.AuthDataTypeEnum.usbfunc
-					retType = CAuthDeviceSetting.AuthDataTypeEnum.usbfunc_print
-				Case CUserAuthData.AuthDataTypeEnum.device
-					retType = CAuthDeviceSetting.AuthDataTypeEnum.ui
-				Case CUserAuthData.AuthDataTypeEnum.nfc_idmdirect
-					retType = CAuthDeviceSetting.AuthDataTypeEnum.ui_idmdirect
-				Case CUserAuthData.AuthDataTypeEnum.mobile
-					retType = CAuthDeviceSetting.AuthDataTypeEnum.mobile
+				Case CUserAuthData.AuthDataTypeEnum.None
+					retType = CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
+				Case CUserAuthData.AuthDataTypeEnum.Biometric
+					retType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric
+				Case CUserAuthData.AuthDataTypeEnum.ExtraCardType
+					retType = CAuthDeviceSetting.AuthDataTypeEnum.None
+				Case CUserAuthData.AuthDataTypeEnum.TouchCardCac
+					retType = CAuthDeviceSetting.AuthDataTypeEnum.TouchCardCac
+				Case CUserAuthData.AuthDataTypeEnum.ExtraCardType
+					retType = CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
+				Case CUserAuthData.AuthDataTypeEnum.ExtraCardType
+					retType = CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
+				Case CUserAuthData.AuthDataTypeEnum.None
+					retType = CAuthDeviceSetting.AuthDataTypeEnum.None
+				Case CUserAuthData.AuthDataTypeEnum.Felica
+					retType = CAuthDeviceSetting.AuthDataTypeEnum.Felica
+				Case CUserAuthData.AuthDataTypeEnum.Android
+					retType = CAuthDeviceSetting.AuthDataTypeEnum.Android
 				' An unknown user type maps to none, not to an error.
 				Case Else
 					retType = CAuthDeviceSetting.AuthDataTypeEnum.none

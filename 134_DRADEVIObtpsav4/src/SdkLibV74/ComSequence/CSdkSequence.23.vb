@@ -14,8 +14,6 @@ Namespace SdkLibV74.ComSequence
     Partial Public MustInherit Class CSdkSequence
 
 #Region "各種フィールド・プロパティ"
-        <CLSCompliant(False)>
-        Protected m_Req As AppRequest.AppRequest
 
 #End Region
 
@@ -79,7 +77,7 @@ Namespace SdkLibV74.ComSequence
                     ' result.
                     AuthenticationType = ConvertAuthDataType(AuthenticationType, AuthUser.UserAuthData.AuthDataType)
                     Select Case AuthenticationType
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricVeins
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             ActionType = BioAuth
                             CardType = ""
                             ' Reads AuthenticationDataLength before any branch of this iteration
@@ -97,11 +95,11 @@ Namespace SdkLibV74.ComSequence
                             ActionType = CardAuth
                             CardType = "Hid"
                             AuthenticationDataLength = 16
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FCF_General
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                             ActionType = CardAuth
                             CardType = "FcfGeneral"
                             AuthenticationDataLength = 272
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FCF_Campus
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                             ActionType = CardAuth
                             CardType = "FcfCampus"
                             AuthenticationDataLength = 272
@@ -214,7 +212,7 @@ Namespace SdkLibV74.ComSequence
 
                         ' Biometric users send an empty CardType, so the empty element is removed
                         ' from the request instead of being sent blank.
-                        If AuthenticationType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricVeins Then
+                        If AuthenticationType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                             req = req.Replace("<CardType></CardType>", "")
                         End If
 

@@ -10,7 +10,6 @@ Imports DRADEVIO.bt.psa.v4.Data
 
 Namespace SdkLibV74.ComSequence
 Partial Public MustInherit Class CSdkSequence
-    <CLSCompliant(False)> Protected m_Req As DRADEVIO.OpenAPISDK.BaseLayer.AppRequest.AppRequest
 
     '-------------------------------
     '戻り情報

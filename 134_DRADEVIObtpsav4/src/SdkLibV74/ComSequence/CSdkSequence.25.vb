@@ -24,10 +24,6 @@ Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 Namespace SdkLibV74.ComSequence
     Partial Public MustInherit Class CSdkSequence
 
-        <CLSCompliant(False)>
-        Protected m_Req As DRADEVIO.OpenAPISDK.BaseLayer.AppRequest.AppRequest
-        <CLSCompliant(False)>
-        Protected m_OapVersion As ExVersion
 
 #Region "Common Functions"
 

@@ -22,17 +22,7 @@ Namespace SdkLibV74.ComSequence
 
 #Region " 共通プロパティ "
 
-        ''' <summary>
-        ''' リクエスト
-        ''' </summary>
-        <CLSCompliant(False)>
-        Protected m_Req As AppRequest.AppRequest
 
-        ''' <summary>
-        ''' OpenAPIバージョン情報
-        ''' </summary>
-        <CLSCompliant(False)>
-        Protected m_OapVersion As ExVersion
 
 #End Region
 
@@ -413,7 +403,7 @@ Namespace SdkLibV74.ComSequence
                 Select Case type
                     Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         objSetPackageData.RequestItem = CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.NoAuthentication
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.None
                         ' Returns before the FileID is incremented and before any file is built.
                         ' Finally still runs, and the File.Exists check keeps the delete from
                         ' failing on the file that was never created.

@@ -16,10 +16,6 @@ Namespace SdkLibV74.ComSequence
 Partial Public MustInherit Class CSdkSequence
 
 #Region "Member variable"
-    <CLSCompliant(False)>
-    Protected m_Req As Global.DRADEVIO.OpenAPISDK.BaseLayer.AppRequest.AppRequest
-    <CLSCompliant(False)>
-    Protected m_OapVersion As Global.DRADEVIO.OpenAPISDK.BaseLayer.DataModels.ExVersion
 #End Region
 
 #Region "Get config from SCV"
@@ -433,9 +429,9 @@ Partial Public MustInherit Class CSdkSequence
     ''' </summary>
     Protected Function isSupportUserVLAN() As Boolean
         Select Case Me.m_targetDevice.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode
-            Case CAuthSetting.EAuthModeSimple.Network, CAuthSetting.EAuthModeSimple.UserNumber, CAuthSetting.EAuthModeSimple.NoAuthentication
+            Case CAuthSetting.EAuthModeSimple.MiddleServer, CAuthSetting.EAuthModeSimple.UserAuth, CAuthSetting.EAuthModeSimple.None
                 Return False
-            Case CAuthSetting.EAuthModeSimple.UserList
+            Case CAuthSetting.EAuthModeSimple.UserAuth
                 Return True
             Case Else
                 Return False

@@ -11,8 +11,6 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV74.Device.AdminSetting.Permanent
 Namespace SdkLibV74.ComSequence
 Partial Public MustInherit Class CSdkSequence
 
-    <CLSCompliant(False)>
-    Protected m_Req As OpenAPISDK.BaseLayer.AppRequest.AppRequest
 
 #Region "初期設定VLAN"
     ''' <summary>
@@ -386,7 +384,7 @@ Partial Public MustInherit Class CSdkSequence
             strAuthSettingMsg = CMessageUtility.GetAuthSettingMessage(m_targetDevice.DeviceDataVLAN.Authentication.AuthSetting, m_MessageNamespace, ipFilterenabled)
 
             strSend = String.Format("<AppReqSetDevicePermanentSetting><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><RequestItem>Authentication</RequestItem>{2}</AppReqSetDevicePermanentSetting>", m_AuthKey, m_LockKey, strAuthSettingMsg)
-            Dim serversetting As LdapServerSetting = m_targetDevice.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.ServerSetting
+            Dim serversetting As DataObjectV74.Device.UserAuth.Parameter.CServerSetting = m_targetDevice.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.ServerSetting
             ' Matches only the self-closed empty ReusableTimeV2 tag; a match at index 0 or 1 is
             ' not counted.
             If strAuthSettingMsg.IndexOf("<ReusableTimeV2 />") > 1 Then
@@ -489,13 +487,13 @@ Partial Public MustInherit Class CSdkSequence
                         cardType = "Hid"
                         _authSize = 16
 
-                    Case DataObjectV74.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FCF
+                    Case DataObjectV74.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                         attachFileName = "CardAuth"
                         cardType = "FcfGeneral"
                         ' 272 bytes means card data is padded to 544 characters below.
                         _authSize = 272
 
-                    Case DataObjectV74.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FCF_Campous
+                    Case DataObjectV74.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                         attachFileName = "CardAuth"
                         cardType = "FcfCampus"
                         _authSize = 272
@@ -505,7 +503,7 @@ Partial Public MustInherit Class CSdkSequence
                         cardType = "Ssfc"
                         _authSize = 272
 
-                    Case DataObjectV74.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Legic
+                    Case DataObjectV74.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                         attachFileName = "CardAuth"
                         cardType = "LegicPid"
                         _authSize = 16
@@ -523,7 +521,7 @@ Partial Public MustInherit Class CSdkSequence
                         attachFileName = "CardAuth"
                         cardType = "FelicaPrivate"
                         _authSize = 16
-                    Case DataObjectV74.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Joined
+                    Case DataObjectV74.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                         attachFileName = "CardAuth"
                         cardType = "Multiple"
                         'AuthDataNumを求める

@@ -14,11 +14,6 @@ Namespace SdkLibV74.ComSequence
     ''' </summary>
     Partial Public MustInherit Class CSdkSequence
 
-        ''' <summary>
-        ''' •ÁØƒTƒuƒVƒXƒeƒ€‚ð—–‹ØŒn‚ÉÚ‘±‚·‚é‚½‚ß‚ÉŒÄ‚ÑŽg‚í‚ê‚éŒÄ‚Ño‚µƒTƒuƒVƒXƒeƒ€
-        ''' </summary>
-        <CLSCompliant(False)>
-        Protected m_Req As AppRequest.AppRequest
 
 #Region "GetAddressBook Function"
 

@@ -17,12 +17,6 @@ Namespace SdkLibV74.ComSequence
 
 #Region "フィールド"
 
-        ''' <summary>
-        ''' 送信リクエスト
-        ''' </summary>
-        ''' <remarks></remarks>
-        <CLSCompliant(False)>
-        Protected m_Req As OpenAPISDK.BaseLayer.AppRequest.AppRequest
 
 #End Region
 

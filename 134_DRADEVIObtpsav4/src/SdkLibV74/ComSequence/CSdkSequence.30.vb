@@ -21,10 +21,6 @@ Namespace SdkLibV74.ComSequence
 
 #Region "メンバー変数定義"
 
-		<CLSCompliant(False)>
-		Protected m_Req As DRADEVIO.OpenAPISDK.BaseLayer.AppRequest.AppRequest	'OpenAPISDKのRequestクラス
-		<CLSCompliant(False)>
-		Protected m_OapVersion As ExVersion										'OpenApiController
 
 #End Region
 

@@ -21,15 +21,6 @@ Namespace SdkLibV74.ComSequence
         '操作対象のコールバックポートを保持する
 
 #Region "アクセス情報"
-        ''' <summary>
-        ''' Request sender shared by all package calls. Every call passes the operation name
-        ''' "AppReqSetPackageData" and sends the attachment as multipart.
-        ''' </summary>
-        <CLSCompliant(False)>
-        Protected m_Req As AppRequest.AppRequest
-        'アクセスしたオペレーションのバージョン
-        <CLSCompliant(False)>
-        Protected m_OapVersion As ExVersion
 
 #End Region
 
@@ -71,9 +62,9 @@ Namespace SdkLibV74.ComSequence
                 reqMsg.LockKey = m_LockKey
 
                 Select Case AuthDataType
-                Case CAuthDeviceSetting.AuthDataTypeEnum.biometricAuthData
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                     reqMsg.RequestItem = CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
-                Case CAuthDeviceSetting.AuthDataTypeEnum.custom
+                Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                     ' A custom auth data type sends no request and counts as success. No
                     ' attachment exists yet, so the Finally block's File.Exists check finds
                     ' nothing to delete.
@@ -186,9 +177,9 @@ Namespace SdkLibV74.ComSequence
                 reqMsg.LockKey = m_LockKey
 
                 Select Case AuthDataType
-                Case CAuthDeviceSetting.AuthDataTypeEnum.biometricAuthData
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                     reqMsg.RequestItem = CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
-                Case CAuthDeviceSetting.AuthDataTypeEnum.custom
+                Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                     Return True
                 Case Else
                     'UserAuthData

@@ -19,13 +19,6 @@ Namespace SdkLibV74.ComSequence
 #Region "---< VARIABLES >--"
 
         '-----------------------------------------------------
-        'OpenAPI 共通変数
-        '-----------------------------------------------------
-        <CLSCompliant(False)>
-        Protected m_Req As AppReq.AppRequest
-        <CLSCompliant(False)>
-        Protected m_OapVersion As ExVersion
-        '-----------------------------------------------------
 
 #End Region
 
@@ -371,7 +364,7 @@ Namespace SdkLibV74.ComSequence
             Dim UIValue As Integer = 0
 
             '単純認証モードの場合、何も行わない。
-            If m_targetDevice.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode = Device.UserAuth.CAuthSetting.EAuthModeSimple.E_Custom Then
+            If m_targetDevice.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode = Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 Return True
             End If
 
@@ -668,10 +661,10 @@ Namespace SdkLibV74.ComSequence
             If m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.Hdd.IsInstalled Then
                 'Auth Improvement End
                 'V71 VLAN #20522 VLAN
-                If Device.UserAuth.CAuthSetting.EAuthModeSimple.Count_Copy = m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode Then
+                If Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth = m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode Then
 
                     'UserAuth.AuthSetting.SimpleAuthenticateModeはA,B,C,Dの 場合、VLAN機種User登録数は500とする。
-                    If Device.UserAuth.CAuthSetting.EAuthModeSimple.Count_Copy.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Or Device.UserAuth.CAuthSetting.EAuthModeSimple.E_Custom.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
+                    If Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Or Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
                         ' Reached with an HDD installed and the second network in Count_Copy mode.
                         ' The first network's mode picks the limits: Count_Copy or E_Custom gives
                         ' 500 entries and 500 assigned users on both networks. All limits are
@@ -682,7 +675,7 @@ Namespace SdkLibV74.ComSequence
                         m_DeviceInfo.DeviceDataB02.Authentication.AuthCapability.MaxEntry = "500"
                         m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.AuthMode.AssignedAuthUser = "500"
 
-                    ElseIf Device.UserAuth.CAuthSetting.EAuthModeSimple.Printer.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
+                    ElseIf Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
                         'UserAuth.AuthSetting.SimpleAuthenticateModeはFの 場合、VLAN機種User登録数は500とする。 500 -1（管理者） 
                         'V71 #20540 MaxEntryは固定値500で問題なし。
                         m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthCapability.MaxEntry = "500"
@@ -699,7 +692,7 @@ Namespace SdkLibV74.ComSequence
                     Else
                         ' E or Fax on the first network keeps its MaxEntry at 500 but sets its
                         ' assigned users to 0. The second network gets 500 and 500.
-                        If Device.UserAuth.CAuthSetting.EAuthModeSimple.E.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Or Device.UserAuth.CAuthSetting.EAuthModeSimple.Fax.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
+                        If Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Or Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
                             m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthCapability.MaxEntry = "500"
                             m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthSetting.AuthMode.AssignedAuthUser = "500"
                             'V71 VLAN
@@ -731,17 +724,17 @@ Namespace SdkLibV74.ComSequence
 
                 ' Without an HDD the same table applies with every figure divided by ten: 500
                 ' becomes 50, 1000 becomes 100 and 800 becomes 80.
-                If Device.UserAuth.CAuthSetting.EAuthModeSimple.Count_Copy = m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode Then
+                If Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth = m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode Then
 
                     'UserAuth.AuthSetting.SimpleAuthenticateModeはA,B,C,Dの 場合、VLAN機種User登録数は50とする。
-                    If Device.UserAuth.CAuthSetting.EAuthModeSimple.Count_Copy.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Or Device.UserAuth.CAuthSetting.EAuthModeSimple.E_Custom.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
+                    If Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Or Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
                         m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthCapability.MaxEntry = "50"
                         m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthSetting.AuthMode.AssignedAuthUser = "50"
 
                         m_DeviceInfo.DeviceDataB02.Authentication.AuthCapability.MaxEntry = "50"
                         m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.AuthMode.AssignedAuthUser = "50"
 
-                    ElseIf Device.UserAuth.CAuthSetting.EAuthModeSimple.Printer.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
+                    ElseIf Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
                         'UserAuth.AuthSetting.SimpleAuthenticateModeはFの 場合、VLAN機種User登録数は50とする。 50 -1（管理者） 
                         'V71 #20540 MaxEntryは固定値50で問題なし。
                         m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthCapability.MaxEntry = "50"
@@ -756,7 +749,7 @@ Namespace SdkLibV74.ComSequence
                         'V71 VLAN
                     Else
                         'UserAuth.AuthSetting.SimpleAuthenticateModeはBの 場合、VLAN機種User100となる。
-                        If Device.UserAuth.CAuthSetting.EAuthModeSimple.E.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Or Device.UserAuth.CAuthSetting.EAuthModeSimple.Fax.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
+                        If Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Or Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
                             m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthCapability.MaxEntry = "50"
                             m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthSetting.AuthMode.AssignedAuthUser = "50"
                             'V71 VLAN

@@ -12,8 +12,6 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV74
 Namespace SdkLibV74.ComSequence
 
     Partial Public MustInherit Class CSdkSequence
-        <CLSCompliant(False)>
-        Protected m_Req As AppRequest.AppRequest
 
         ''' <summary>
         ''' Resets panel top-menu slots that differ between the read and wanted lists and are bound

@@ -21,12 +21,6 @@ Namespace SdkLibV74.ComSequence
 
 #Region " Member variables "
 
-		''' <summary> API要求オブジェクト </summary>
-		<CLSCompliant(False)>
-		Protected m_Req As OpenAPISDK.BaseLayer.AppRequest.AppRequest
-		''' <summary> OAPバージョン </summary>
-		<CLSCompliant(False)>
-		Protected m_OapVersion As OpenAPISDK.BaseLayer.DataModels.ExVersion
 
 
 

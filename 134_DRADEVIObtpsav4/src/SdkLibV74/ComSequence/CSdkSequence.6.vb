@@ -13,12 +13,6 @@ Namespace SdkLibV74.ComSequence
 	Partial Public MustInherit Class CSdkSequence
 
 #Region "Property"
-		''' <summary>
-		''' Marking this member non-CLS-compliant keeps the assembly's CLS check from flagging the
-		''' AppRequest type on a protected field.
-		''' </summary>
-		<CLSCompliant(False)>
-		Protected m_Req As AppRequest
 #End Region
 
 #Region "ExecuteメソッドIn/Out用処理（スキャン）"
@@ -878,7 +872,7 @@ Namespace SdkLibV74.ComSequence
 					content _
 					)
 
-				Dim mode As CServerSetting = m_targetDevice.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting
+				Dim mode As DataObjectV74.Device.UserAuth.Parameter.CServerSetting = m_targetDevice.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting
 
 				' The ActiveDirectoryTicket tag is passed through delTag only when content holds
 				' the empty element "<ReusableTimeV2 />" at index 2 or later; a match at index 0

@@ -10,8 +10,6 @@ Namespace SdkLibV74.ComSequence
 
 #Region "Member"
 
-        <CLSCompliant(False)>
-        Protected m_Req As AppRequest.AppRequest
 
 #End Region
 
@@ -40,7 +38,7 @@ Namespace SdkLibV74.ComSequence
 
             ' With no authentication and no print filter there is no card-reader setting to read.
             ' The request is skipped and True is returned, leaving AuthDeviceSetting as it was.
-            If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.NoAuth_NoPrintFilter Then
+            If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.None Then
                 Return True
             End If
 
@@ -801,7 +799,7 @@ CheckBufAndRtn:
         Protected Function isSupportUserAuthAndTrack() As Boolean
 
             If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode _
-                <> CAuthSetting.EAuthModeSimple.User_and_Account_Track_Auth Then
+                <> CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 Return False
             End If
 
@@ -814,22 +812,22 @@ CheckBufAndRtn:
             Dim ret As Boolean
 
             Select Case Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.AuthMode.AuthType
-                Case CAuthSetting.EAuthMode.PublicUser
-                Case CAuthSetting.EAuthMode.LocalDevice
-                Case CAuthSetting.EAuthMode.NetworkAuth
+                Case CAuthSetting.EAuthMode.None
+                Case CAuthSetting.EAuthMode.Device
+                Case CAuthSetting.EAuthMode.Server
             End Select
             ' User_and_Account_Only_Auth and User_and_Account_Track_Auth give True. Any other
             ' value falls through and returns False, the default of ret.
             Select Case Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                Case CAuthSetting.EAuthModeSimple.Public_Access
+                Case CAuthSetting.EAuthModeSimple.TrackAccount
                     Return False
-                Case CAuthSetting.EAuthModeSimple.NoAuth_NoPrintFilter
+                Case CAuthSetting.EAuthModeSimple.None
                     Return False
-                Case CAuthSetting.EAuthModeSimple.NoAuth_PrintFilter
+                Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return False
-                Case CAuthSetting.EAuthModeSimple.User_and_Account_Only_Auth
+                Case CAuthSetting.EAuthModeSimple.UserAuth
                     Return True
-                Case CAuthSetting.EAuthModeSimple.User_and_Account_Track_Auth
+                Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
             End Select
 
@@ -847,9 +845,9 @@ CheckBufAndRtn:
 
             Try
                 Select Case Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                    Case CAuthSetting.EAuthModeSimple.NoAuth_NoPrintFilter
+                    Case CAuthSetting.EAuthModeSimple.None
                         Return False
-                    Case CAuthSetting.EAuthModeSimple.Public_Access
+                    Case CAuthSetting.EAuthModeSimple.TrackAccount
                         Return False
                 End Select
                 ret = True

@@ -14,7 +14,6 @@ Imports DRADEVIO.BASE.Encrypt
 Namespace SdkLibV74.ComSequence
 Partial Public MustInherit Class CSdkSequence
 
-	<CLSCompliant(False)> Protected m_Req As AppRequest.AppRequest
 
 #Region "  User Auth Methods  "
 
@@ -124,7 +123,7 @@ Partial Public MustInherit Class CSdkSequence
 			Return False
 		End If
 
-		If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.SecureAuth Then
+		If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuth Then
 			'SecureAuthで動作している場合はトラックは対応しない
 			Return False
 		End If

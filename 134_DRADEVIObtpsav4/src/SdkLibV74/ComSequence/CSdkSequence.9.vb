@@ -16,8 +16,6 @@ Partial Public MustInherit Class CSdkSequence
 
 #Region "変数定義"
 
-	<CLSCompliant(False)>
-	Protected m_Req As AppRequest.AppRequest
 
 #End Region
 
@@ -233,7 +231,7 @@ Partial Public MustInherit Class CSdkSequence
 				Dim userInfo As CUserInfo = _UserInfoCollection.Item(intCnt)
 				' Only users whose EditFlag equals 编集なし are sent. Every other flag value is
 				' skipped without a request.
-				If userInfo.EditFlag = CEnumDefine.EEditFlag.编集なし Then
+				If userInfo.EditFlag = CEnumDefine.EEditFlag.Registered Then
 					' 認証キーが取得できたら装置ユーザーの認証情報を設定する
 					strDevAuthSetInfo = CMessageUtility.GetAuthUserSettingMessage(userInfo.AuthUserSetting, m_MessageNamespace, isSupportUserAuthAndTrack(), IsDeletePassword(_AuthMode))
 					strMsg = String.Format(
@@ -270,7 +268,7 @@ Partial Public MustInherit Class CSdkSequence
 							'エラー処理中エラー処理
 						End Try
 						If m_Fault IsNot Nothing Then
-							Dim errInfo As CErrorInfo = m_Fault.detail.Result.ErrorDetails
+							Dim errInfo As String = m_Fault.detail.Result.ErrorDetails
 						End If
 						log("RegistUserAuthSetting", False, New Object() {userInfo.AuthUserSetting.UserName})
 						' Stops at the first NAK. Users already sent in earlier iterations stay
@@ -367,7 +365,7 @@ Partial Public MustInherit Class CSdkSequence
 						'エラー処理中エラー処理
 					End Try
 					If m_Fault IsNot Nothing Then
-						Dim errInfo As CErrorInfo = m_Fault.detail.Result.ErrorDetails
+						Dim errInfo As String = m_Fault.detail.Result.ErrorDetails
 					End If
 					log("RegistUserAuthSetting", False, New Object() {userInfo.AuthUserSetting.UserName})
 					Return False

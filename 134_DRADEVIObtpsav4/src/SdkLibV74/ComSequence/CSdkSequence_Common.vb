@@ -14,11 +14,7 @@ Namespace SdkLibV74.ComSequence
     Partial Public MustInherit Class CSdkSequence
 #Region ""
 
-        <CLSCompliant(False)>
-        Protected m_Req As DRADEVIO.OpenAPISDK.BaseLayer.AppRequest.AppRequest
 
-        <CLSCompliant(False)>
-        Protected m_OapVersion As DRADEVIO.OpenAPISDK.BaseLayer.DataModels.ExVersion
 
 #End Region
 

@@ -13,8 +13,6 @@ Partial Public MustInherit Class CSdkSequence
 
 #Region " Variable Definition "
 
-    <CLSCompliant(False)>
-    Protected m_Req As OpenAPISDK.BaseLayer.AppRequest.AppRequest
 
     '-- Event
 
@@ -373,46 +371,46 @@ Partial Public MustInherit Class CSdkSequence
                 ' Only Finger1 maps to BiometricAuth, and the listed card and other types map to
                 ' CardAuth. Any other type leaves userType empty and the user is skipped.
                 Select Case device_auth_type
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.Finger1
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         userType = "BiometricAuth"
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.IC
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         userType = "CardAuth"
 
                     Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                         userType = "CardAuth"
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.Ex_IC
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         userType = "CardAuth"
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.Ex_BarCode
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         userType = "CardAuth"
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.Ex_Unknown
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         userType = "CardAuth"
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.VeinDevice
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         userType = "CardAuth"
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.AlmostFelica
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                         userType = "CardAuth"
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.QR
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         userType = "CardAuth"
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.IDm
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                         userType = "CardAuth"
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.iClass
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                         userType = "CardAuth"
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.HIDWave
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
                         userType = "CardAuth"
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.IC2
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         userType = "CardAuth"
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.HIDProx
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
                         userType = "CardAuth"
                 End Select
 

@@ -45,7 +45,7 @@ Namespace SdkLibV74.ComSequence
             ' The registered users and tracks are taken from the restore data before anything on
             ' the device is deleted.
             Dim _targetUserCollection As CUserInfoCollection = CAuthDataUtility.GetRegisteredData(Me.m_targetDevice.DeviceDataB02.Authentication.UserCollection)
-            Dim _publicUser As KeyValuePair(Of String, CUserInfo) = CAuthDataUtility.GetPublicUserSetting(Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting)
+            Dim _publicUser As CUserInfo = CAuthDataUtility.GetPublicUserSetting(Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting)
             Dim _targetTrackCollection As CTrackInfoCollection = CAuthDataUtility.GetRegisteredData(Me.m_targetDevice.DeviceDataB02.Authentication.TrackCollection)
 
             '認証設定         
@@ -156,7 +156,7 @@ Namespace SdkLibV74.ComSequence
         Protected Function WriteAuthDataforSuperRestoreVLAN(ByVal _Device As CDevice) As Boolean
 
             Dim _targetUserCollection As CUserInfoCollection = CAuthDataUtility.GetRegisteredData(Me.m_targetDevice.DeviceDataB02VLAN.Authentication.UserCollection)
-            Dim _publicUser As KeyValuePair(Of String, CUserInfo) = CAuthDataUtility.GetPublicUserSetting(Me.m_targetDevice.DeviceDataB02VLAN.Authentication.AuthSetting)
+            Dim _publicUser As CUserInfo = CAuthDataUtility.GetPublicUserSetting(Me.m_targetDevice.DeviceDataB02VLAN.Authentication.AuthSetting)
 
             '認証設定         
             If Not Me.WriteAuthenticationVLAN Then
@@ -428,7 +428,7 @@ Namespace SdkLibV74.ComSequence
             Return bRes
         End Function
 
-        Public Property Device() As DRADEVIO.bt.psa.v4.DataObjectV74.CDevice
+        Public Property Device() As DRADEVIO.bt.psa.v4.DataObjectV74.CDevice Implements IComExecutable.Device
             Get
                 ' Both the getter and the setter go through Copy, so the sequence does not hand
                 ' out or keep the caller's instance. Setting Nothing throws.
@@ -439,7 +439,7 @@ Namespace SdkLibV74.ComSequence
             End Set
         End Property
 
-        Public Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
+        Public Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get
                 ' As with Device, both directions go through Copy. Setting Nothing throws.
                 Return m_DeviceManagementInfo.Copy()
@@ -747,7 +747,7 @@ Namespace SdkLibV74.ComSequence
             End Get
         End Property
 
-        Public Property LastSdkErrorInfo() As Integer
+        Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 ' faultcode is stored as a string, so a non-numeric code makes this getter throw
                 ' InvalidCastException.
@@ -766,7 +766,7 @@ Namespace SdkLibV74.ComSequence
             End Set
         End Property
 
-        Public Property LastOpenAPIErrorDetail() As String
+        Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
             Get
                 Return Me.m_Fault.faultstring
             End Get
@@ -781,7 +781,7 @@ Namespace SdkLibV74.ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property LogFileName() As String
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 ' Returns "" when no logger exists.
                 If myLogger Is Nothing Then
@@ -825,7 +825,7 @@ Namespace SdkLibV74.ComSequence
             Me.myDialogResult = Me.frmCommunicationSetting.ShowDialog(Me.m_Parent)
         End Sub
 
-        Public Event NextDevice() Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
         '2010/10/08 0011578: [機能追加] リストア時にボックス削除オプションを追加‏ ---------->>>>>
         Private myBoxDeleteOption As EUserBoxDeleteOption = EUserBoxDeleteOption.E_Public

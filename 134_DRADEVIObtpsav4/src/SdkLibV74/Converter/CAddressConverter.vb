@@ -24,17 +24,17 @@ Namespace SdkLibV74.Converter
 
             For indexSub = 0 To dest.SubjectSettingList.Count - 1
                 If dest.SubjectSettingList.Item(indexSub).IsEntry Then
-                    dest.SubjectSettingList.Item(indexSub).EditFlag = CEnumDefine.EEditFlag.NoChange
+                    dest.SubjectSettingList.Item(indexSub).EditFlag = CEnumDefine.EEditFlag.Registered
                 Else
-                    dest.SubjectSettingList.Item(indexSub).EditFlag = CEnumDefine.EEditFlag.Delete
+                    dest.SubjectSettingList.Item(indexSub).EditFlag = CEnumDefine.EEditFlag.Deleted
                 End If
             Next
 
             For indexCont = 0 To dest.ContentSettingList.Count - 1
                 If dest.ContentSettingList.Item(indexCont).IsEntry Then
-                    dest.ContentSettingList.Item(indexCont).EditFlag = CEnumDefine.EEditFlag.NoChange
+                    dest.ContentSettingList.Item(indexCont).EditFlag = CEnumDefine.EEditFlag.Registered
                 Else
-                    dest.ContentSettingList.Item(indexCont).EditFlag = CEnumDefine.EEditFlag.Delete
+                    dest.ContentSettingList.Item(indexCont).EditFlag = CEnumDefine.EEditFlag.Deleted
                 End If
             Next
 
@@ -43,9 +43,9 @@ Namespace SdkLibV74.Converter
                 ' Only Nothing or "" counts as empty, so whitespace-only text is kept.
                 If dest.PrefixSettingList.Item(indexFix).Prefix Is Nothing OrElse _
                     "".Equals(dest.PrefixSettingList.Item(indexFix).Prefix) Then
-                    dest.PrefixSettingList.Item(indexFix).EditFlag = CEnumDefine.EEditFlag.Delete
+                    dest.PrefixSettingList.Item(indexFix).EditFlag = CEnumDefine.EEditFlag.Deleted
                 Else
-                    dest.PrefixSettingList.Item(indexFix).EditFlag = CEnumDefine.EEditFlag.NoChange
+                    dest.PrefixSettingList.Item(indexFix).EditFlag = CEnumDefine.EEditFlag.Registered
                 End If
 
             Next
@@ -54,9 +54,9 @@ Namespace SdkLibV74.Converter
 
                 If dest.SuffixSettingList.Item(indexFix).Suffix Is Nothing OrElse _
                     "".Equals(dest.SuffixSettingList.Item(indexFix).Suffix) Then
-                    dest.SuffixSettingList.Item(indexFix).EditFlag = CEnumDefine.EEditFlag.Delete
+                    dest.SuffixSettingList.Item(indexFix).EditFlag = CEnumDefine.EEditFlag.Deleted
                 Else
-                    dest.SuffixSettingList.Item(indexFix).EditFlag = CEnumDefine.EEditFlag.NoChange
+                    dest.SuffixSettingList.Item(indexFix).EditFlag = CEnumDefine.EEditFlag.Registered
                 End If
 
             Next

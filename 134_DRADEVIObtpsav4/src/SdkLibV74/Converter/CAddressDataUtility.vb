@@ -53,10 +53,10 @@ Namespace SdkLibV74.Converter
                 ' clsUpdated and clsNew are added whatever the source flag is. clsNone, clsDelete
                 ' and any other flag are skipped.
                 Select Case oWorkAbbr.EditFlag
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsNone ' 登録情報;変化なし
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered ' 登録情報;変化なし
                         Continue For
 
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsUpdated, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsNew ' 登録情報;新規
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended ' 登録情報;新規
                         ' 更新と新規はamc追加時は同様の処理
                         oResult.Add(oWorkAbbr.Copy())
                         Continue For
@@ -64,7 +64,7 @@ Namespace SdkLibV74.Converter
                     ' Visual Basic Select Case never falls through. This empty case lets execution
                     ' continue past End Select to the source-flag check below. Adding Continue For
                     ' here would drop these entries from the register list.
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsDeleteTag ' 登録情報;削除;ハードデータ改変により削除予定
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted ' 登録情報;削除;ハードデータ改変により削除予定
                         ' データ取得時に何らかの理由で登録されたため、データコピー要求では処理なし
 
                     Case Else
@@ -75,7 +75,7 @@ Namespace SdkLibV74.Converter
                 ' Only clsDeleteTag reaches this check, because every other Case ends in Continue
                 ' For. A work entry tagged for deletion is registered again only when its source
                 ' entry is clsNone. Any other source flag leaves it out.
-                If oSourceAbbr.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsNone Then
+                If oSourceAbbr.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     oResult.Add(oWorkAbbr.Copy())
                 End If
 
@@ -125,17 +125,17 @@ Namespace SdkLibV74.Converter
                 oWorkKey = oWorkKeyCollection.Item(i)
 
                 Select Case oWorkKey.EditFlag
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsNone ' 登録情報;変化なし
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered ' 登録情報;変化なし
                         Continue For
 
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsUpdated, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsNew ' 登録情報;新規
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended ' 登録情報;新規
                         ' 更新と新規はamc追加時は同様の処理
                         oResult.Add(oWorkKey.Copy())
                         Continue For
 
                     ' This case is left empty so execution continues after End Select to the
                     ' source-flag check. That check decides whether the key is registered.
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsDeleteTag ' 登録情報;削除;ハードデータ改変により削除予定
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted ' 登録情報;削除;ハードデータ改変により削除予定
                         ' データ取得時に何らかの理由で登録されたため、データコピー要求では処理なし
 
                     Case Else
@@ -145,7 +145,7 @@ Namespace SdkLibV74.Converter
 
                 ' Only clsDeleteTag reaches this check. The work key is registered again only when
                 ' its source key is clsNone.
-                If oSourceKey.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsNone Then
+                If oSourceKey.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     oResult.Add(oWorkKey.Copy())
                 End If
 
@@ -195,8 +195,8 @@ Namespace SdkLibV74.Converter
                     ' entry is clsDelete or clsNone. Example: source clsDeleteTag with work
                     ' clsNone is listed here, while source clsNone with work clsDeleteTag goes to
                     ' the register list instead. The work entry, not the source entry, is copied.
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsDelete, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsNone ' 登録情報;更新;ハードデータ改変済み
-                        If oSourceAbbr.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsDeleteTag Then
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered ' 登録情報;更新;ハードデータ改変済み
+                        If oSourceAbbr.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                             oResult.Add(oWorkAbbr.Copy())
                         End If
                     Case Else
@@ -248,8 +248,8 @@ Namespace SdkLibV74.Converter
                 Select Case oWorkKey.EditFlag
                     ' A key is listed when the source is clsDeleteTag and the work key is
                     ' clsDelete or clsNone. The work key is copied.
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsDelete, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsNone ' 登録情報;更新;ハードデータ改変済み
-                        If oSourceKey.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsDeleteTag Then
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered ' 登録情報;更新;ハードデータ改変済み
+                        If oSourceKey.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                             oResult.Add(oWorkKey.Copy())
                         End If
                     Case Else
@@ -299,17 +299,17 @@ Namespace SdkLibV74.Converter
                 oWorkGroupAbbr = oWorkGroupAbbrCollection.Item(i)
 
                 Select Case oWorkGroupAbbr.EditFlag
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsNone ' 登録情報;変化なし
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered ' 登録情報;変化なし
                         Continue For
 
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsUpdated, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsNew ' 登録情報;新規
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended ' 登録情報;新規
                         ' 更新と新規はamc追加時は同様の処理
                         oResult.Add(oWorkGroupAbbr.Copy())
                         Continue For
 
                     ' This case is left empty so execution continues after End Select to the
                     ' source-flag check. That check decides whether the group is registered.
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsDeleteTag ' 登録情報;削除;ハードデータ改変により削除予定
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted ' 登録情報;削除;ハードデータ改変により削除予定
                         ' データ取得時に何らかの理由で登録されたため、データコピー要求では処理なし
 
                     Case Else
@@ -319,7 +319,7 @@ Namespace SdkLibV74.Converter
 
                 ' Only clsDeleteTag reaches this check. The work group is registered again only
                 ' when its source group is clsNone.
-                If oSourceGroupAbbr.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsNone Then
+                If oSourceGroupAbbr.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     oResult.Add(oWorkGroupAbbr.Copy())
                 End If
             Next
@@ -368,8 +368,8 @@ Namespace SdkLibV74.Converter
                 Select Case oWorkGroupAbbr.EditFlag
                     ' A group is listed when the source is clsDeleteTag and the work group is
                     ' clsDelete or clsNone. The work group is copied.
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsDelete, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsNone ' 登録情報;更新;ハードデータ改変済み
-                        If oSourceGroupAbbr.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsDeleteTag Then
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered ' 登録情報;更新;ハードデータ改変済み
+                        If oSourceGroupAbbr.EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                             oResult.Add(oWorkGroupAbbr.Copy())
                         End If
                     Case Else
@@ -397,7 +397,7 @@ Namespace SdkLibV74.Converter
             For iindex = 0 To _AbbrCollection.Count - 1
 
                 ' 登録される予定のデータかつ実態のデータであること
-                If _AbbrCollection.Item(iindex).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsDeleteTag Then
+                If _AbbrCollection.Item(iindex).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     oReturnCollection.Add(_AbbrCollection.Item(iindex).Copy())
                 End If
             Next
@@ -419,7 +419,7 @@ Namespace SdkLibV74.Converter
             For iindex = 0 To _GroupAbbrCollection.Count - 1
 
                 ' 登録される予定のデータかつ実態のデータであること
-                If _GroupAbbrCollection.Item(iindex).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsDeleteTag Then
+                If _GroupAbbrCollection.Item(iindex).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     oReturnCollection.Add(_GroupAbbrCollection.Item(iindex).Copy())
                 End If
             Next
@@ -441,7 +441,7 @@ Namespace SdkLibV74.Converter
             For iindex = 0 To _ProgramKeyCollection.Count - 1
 
                 ' 登録される予定のデータかつ実態のデータであること
-                If _ProgramKeyCollection.Item(iindex).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsDeleteTag Then
+                If _ProgramKeyCollection.Item(iindex).EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     oReturnCollection.Add(_ProgramKeyCollection.Item(iindex).Copy())
                 End If
             Next
@@ -478,7 +478,7 @@ Namespace SdkLibV74.Converter
                     ' Only updated or new entries get a box. Unchanged and deleted entries in box
                     ' mode never cause one to be created. SendMode must not be Nothing for these
                     ' entries, and its comparison with "Box" is case-sensitive.
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsUpdated, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsNew
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
 
                         ' SendMode = Box
                         If elem.SendConfiguration.AddressInfo.SendMode.Equals("Box") Then
@@ -549,7 +549,7 @@ Namespace SdkLibV74.Converter
                     ' These conditions mirror CreateCreatePublicBoxList for addresses. True means
                     ' that call would add at least one box, so change both together or the check
                     ' and the box list disagree.
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsUpdated, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsNew
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
                         ' 公開ボックス設定の場合
                         If elem.SendConfiguration.AddressInfo.SendMode.Equals("Box") Then
 
@@ -592,7 +592,7 @@ Namespace SdkLibV74.Converter
 
                     ' These conditions mirror CreateCreatePublicBoxList for program keys. Change
                     ' both together.
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsUpdated, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsNew
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
                         ' 公開ボックス設定の場合
                         If elem.SendConfiguration.AddressInfo.SendMode.Equals("Box") Then
 
@@ -638,7 +638,7 @@ Namespace SdkLibV74.Converter
                 Select Case elem.EditFlag
                     ' Only updated or new keys get a box. SendMode must not be Nothing for them,
                     ' and the comparison with "Box" is case-sensitive.
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsUpdated, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.clsNew
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
 
                         ' SendMode = Box
                         If elem.SendConfiguration.AddressInfo.SendMode.Equals("Box") Then

@@ -36,7 +36,7 @@ Public Class CAuthDataUtility
                 Dim user As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CUserInfo = users(idx)
 
                 'Insert or Updateかチェック
-                If (user.EditFlag = EEditFlag.Insert OrElse user.EditFlag = EEditFlag.Update) Then
+                If (user.EditFlag = EEditFlag.Appended OrElse user.EditFlag = EEditFlag.Modified) Then
 
                     'AuthNoが未設定の場合、Insert用の項目をセットする
                     If (user.AuthUserSetting.AuthNo Is Nothing _
@@ -96,10 +96,10 @@ Public Class CAuthDataUtility
                 Dim user As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CUserInfo = users(idx)
 
                 'Insert or Updateかチェック
-                If (user.EditFlag = EEditFlag.Insert OrElse user.EditFlag = EEditFlag.Update) Then
+                If (user.EditFlag = EEditFlag.Appended OrElse user.EditFlag = EEditFlag.Modified) Then
 
                     'AuthNoが未設定の場合、Insert用の項目をセットする
-                    If (user.AuthUserSetting.AuthNo Is Nothing OrElse user.AuthUserSetting.AuthNo.Equals("") OrElse user.AuthUserSetting.AuthNo = "0" OrElse user.EditFlag = EEditFlag.Insert) Then
+                    If (user.AuthUserSetting.AuthNo Is Nothing OrElse user.AuthUserSetting.AuthNo.Equals("") OrElse user.AuthUserSetting.AuthNo = "0" OrElse user.EditFlag = EEditFlag.Appended) Then
                         ' An Insert user is always sent as new, so any number it held is replaced
                         ' by "0".
                         user.AuthUserSetting.AuthNo = "0"
@@ -186,10 +186,10 @@ Public Class CAuthDataUtility
                     ' EditFlag check. It happens even when the user ends up not being added.
                     user.UserAuthData.CardType = "ExtraCardType_143"
                 End If
-                If (user.EditFlag = EEditFlag.Insert) Then
+                If (user.EditFlag = EEditFlag.Appended) Then
                     '新規ユーザーはICカードパラメータが設定済みであれば、登録対象とする。
                     retUserList.Add(user.Copy())
-                ElseIf (user.EditFlag = EEditFlag.Update) Then
+                ElseIf (user.EditFlag = EEditFlag.Modified) Then
                     Dim souceUser As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CUserInfo
                     ' AuthNo must hold a number here, because Convert.ToInt32 throws
                     ' FormatException for other text. The lookup is by device number, so an Update
@@ -239,7 +239,7 @@ Public Class CAuthDataUtility
 
             ' Every flag other than Insert and Delete is considered, not only Update. Users with
             ' other flags and no card data are checked as well.
-            If user.EditFlag <> EEditFlag.Insert AndAlso user.EditFlag <> EEditFlag.Delete Then
+            If user.EditFlag <> EEditFlag.Appended AndAlso user.EditFlag <> EEditFlag.Deleted Then
                 If (user.UserAuthData.AuthData Is Nothing _
                     OrElse user.UserAuthData.AuthData.Equals("")) Then
 
@@ -286,13 +286,13 @@ Public Class CAuthDataUtility
             If (Not (user.UserAuthData.AuthData Is Nothing) _
                 AndAlso (Not user.UserAuthData.AuthData.Equals(""))) Then
 
-                If (user.EditFlag = EEditFlag.Insert) Then
+                If (user.EditFlag = EEditFlag.Appended) Then
                     '新規ユーザーは生体認証パラメータが設定済みであれば、登録対象とする。
                     user.UserAuthData.AuthDataArea = "FirstArea"
                     ' AuthDataArea is set on the source user and then copied. Each copy keeps its
                     ' own area, while the source ends with the last area set.
                     retUserList.Add(user.Copy())
-                ElseIf (user.EditFlag = EEditFlag.Update) Then
+                ElseIf (user.EditFlag = EEditFlag.Modified) Then
                     Dim souceUser As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CUserInfo
                     souceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(user.AuthUserSetting.AuthNo))
 
@@ -308,11 +308,11 @@ Public Class CAuthDataUtility
             If (Not (user.UserAuthData.AuthData2 Is Nothing) _
                 AndAlso (Not user.UserAuthData.AuthData2.Equals(""))) Then
 
-                If (user.EditFlag = EEditFlag.Insert) Then
+                If (user.EditFlag = EEditFlag.Appended) Then
                     '新規ユーザーは生体認証パラメータが設定済みであれば、登録対象とする。
                     user.UserAuthData.AuthDataArea = "SecondArea"
                     retUserList.Add(user.Copy())
-                ElseIf (user.EditFlag = EEditFlag.Update) Then
+                ElseIf (user.EditFlag = EEditFlag.Modified) Then
                     Dim souceUser As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CUserInfo
                     souceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(user.AuthUserSetting.AuthNo))
 
@@ -341,7 +341,7 @@ Public Class CAuthDataUtility
         retUserList = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CUserInfoCollection
 
         For Each user As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CUserInfo In userList
-            If user.EditFlag <> EEditFlag.Insert AndAlso user.EditFlag <> EEditFlag.Delete Then
+            If user.EditFlag <> EEditFlag.Appended AndAlso user.EditFlag <> EEditFlag.Deleted Then
                 If (user.UserAuthData.AuthData Is Nothing _
                 OrElse user.UserAuthData.AuthData.Equals("")) Then
 
@@ -358,7 +358,7 @@ Public Class CAuthDataUtility
                 End If
             End If
 
-            If user.EditFlag <> EEditFlag.Insert AndAlso user.EditFlag <> EEditFlag.Delete Then
+            If user.EditFlag <> EEditFlag.Appended AndAlso user.EditFlag <> EEditFlag.Deleted Then
                 If (user.UserAuthData.AuthData2 Is Nothing _
                 OrElse user.UserAuthData.AuthData2.Equals("")) Then
 
@@ -404,7 +404,7 @@ Public Class CAuthDataUtility
                 Dim user As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CUserInfo = users(idx)
 
                 'Insertかチェック
-                If (user.EditFlag = EEditFlag.Insert) Then
+                If (user.EditFlag = EEditFlag.Appended) Then
 
                     'AuthNoが未設定の場合、Insert用の項目をセットする
                     If (user.AuthUserSetting.AuthNo Is Nothing _
@@ -489,7 +489,7 @@ Public Class CAuthDataUtility
                     user.AuthUserSetting.AuthNo = "0"
                 Else
                     Select Case user.EditFlag
-                        Case EEditFlag.Update, EEditFlag.Utility, EEditFlag.UtilityCardEvent, EEditFlag.UtilityBiometricEvent
+                        Case EEditFlag.Modified
                             ' セットする予定のユーザー情報については、既存のユーザー情報で上がっている可能性「も」排除する
                             If (Integer.TryParse(user.AuthUserSetting.AuthNo, existUserNo)) Then
                                 ' List.Remove drops only the first match and returns False when
@@ -506,13 +506,13 @@ Public Class CAuthDataUtility
                 user = users(idx)
 
                 'Insert or Updateかチェック
-                If (user.EditFlag = EEditFlag.Insert OrElse user.EditFlag = EEditFlag.Update) Then
+                If (user.EditFlag = EEditFlag.Appended OrElse user.EditFlag = EEditFlag.Modified) Then
                     'AuthNoが未設定の場合、Insert用の項目をセットする
 
                     If (user.AuthUserSetting.AuthNo Is Nothing OrElse _
                         user.AuthUserSetting.AuthNo.Equals("") OrElse _
                         user.AuthUserSetting.AuthNo = "0" OrElse _
-                        user.EditFlag = EEditFlag.Insert) Then
+                        user.EditFlag = EEditFlag.Appended) Then
 
                         ' セットする予定のユーザー情報には空いている番号が入ってくる
                         If (userNoList.Count > 0) Then
@@ -583,7 +583,7 @@ Public Class CAuthDataUtility
                     user = users(idx)
 
                     'Insert or Updateかチェック
-                    If (user.EditFlag = EEditFlag.Insert OrElse user.EditFlag = EEditFlag.Update) Then
+                    If (user.EditFlag = EEditFlag.Appended OrElse user.EditFlag = EEditFlag.Modified) Then
 
 
                         '認証用共通パラメータ要素：パスワード - Check that the user's password has no change
@@ -609,7 +609,7 @@ Public Class CAuthDataUtility
                     user = users(idx)
 
                     'Insert or Updateかチェック
-                    If (user.EditFlag = EEditFlag.Insert OrElse user.EditFlag = EEditFlag.Update) Then
+                    If (user.EditFlag = EEditFlag.Appended OrElse user.EditFlag = EEditFlag.Modified) Then
 
 
                         '認証用共通パラメータ要素：パスワード - Check that the user's password has no change
@@ -672,7 +672,7 @@ Public Class CAuthDataUtility
                     user.AuthUserSetting.AuthNo = "0"
                 Else
                     Select Case user.EditFlag
-                        Case EEditFlag.Update, EEditFlag.Utility, EEditFlag.UtilityCardEvent, EEditFlag.UtilityBiometricEvent
+                        Case EEditFlag.Modified
                             ' セットする予定のユーザー情報については、既存のユーザー情報で上がっている可能性「も」排除する
                             If (Integer.TryParse(user.AuthUserSetting.AuthNo, existUserNo)) Then
                                 userNoList.Remove(existUserNo)
@@ -686,13 +686,13 @@ Public Class CAuthDataUtility
                 user = users(idx)
 
                 'Insert or Updateかチェック
-                If (user.EditFlag = EEditFlag.Insert OrElse user.EditFlag = EEditFlag.Update) Then
+                If (user.EditFlag = EEditFlag.Appended OrElse user.EditFlag = EEditFlag.Modified) Then
                     'AuthNoが未設定の場合、Insert用の項目をセットする
 
                     If (user.AuthUserSetting.AuthNo Is Nothing OrElse _
                         user.AuthUserSetting.AuthNo.Equals("") OrElse _
                         user.AuthUserSetting.AuthNo = "0" OrElse _
-                        user.EditFlag = EEditFlag.Insert) Then
+                        user.EditFlag = EEditFlag.Appended) Then
 
                         ' セットする予定のユーザー情報には空いている番号が入ってくる
                         If (userNoList.Count > 0) Then
@@ -760,7 +760,7 @@ Public Class CAuthDataUtility
                 Dim user As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CUserInfo = users(idx)
 
                 'Insert or Updateかチェック
-                If (user.EditFlag = EEditFlag.Insert OrElse user.EditFlag = EEditFlag.Update) Then
+                If (user.EditFlag = EEditFlag.Appended OrElse user.EditFlag = EEditFlag.Modified) Then
 
                     'AuthNoが未設定の場合、Insert用の項目をセットする
                     If (user.AuthUserSetting.AuthNo Is Nothing _
@@ -905,7 +905,7 @@ Public Class CAuthDataUtility
                 Dim track As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CTrackInfo = tracks(idx)
 
                 'Edit or Updateかチェック
-                If (track.EditFlag = EEditFlag.Update Or track.EditFlag = EEditFlag.Insert) Then
+                If (track.EditFlag = EEditFlag.Modified Or track.EditFlag = EEditFlag.Appended) Then
 
                     'TrackIDが未設定の場合、Insert用の項目をセットする
                     If (track.TrackSetting.TrackID Is Nothing _
@@ -946,7 +946,7 @@ Public Class CAuthDataUtility
                 Dim track As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CTrackInfo = tracks(idx)
 
                 'Edit or Updateかチェック
-                If (track.EditFlag = EEditFlag.Insert) Then
+                If (track.EditFlag = EEditFlag.Appended) Then
 
                     'TrackIDが未設定の場合、Insert用の項目をセットする
                     If (track.TrackSetting.TrackID Is Nothing _
@@ -984,7 +984,7 @@ Public Class CAuthDataUtility
                 Dim user As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CUserInfo = users(idx)
 
                 'Delete or Updateかチェック
-                If (user.EditFlag = EEditFlag.Delete) Then
+                If (user.EditFlag = EEditFlag.Deleted) Then
                     'AuthNoが未設定の場合、Delete用の項目をセットする
                     '↓がTrueの場合は、登録されていないということよって削除ユーザーリストに追加をしない
                     If (user.AuthUserSetting.AuthNo Is Nothing _
@@ -1017,7 +1017,7 @@ Public Class CAuthDataUtility
         Dim resultBox As New DRADEVIO.bt.psa.v4.DataObjectV74.Device.Box.CUserBoxList
         For idx As Integer = 0 To users.Count - 1
             Dim user As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CUserInfo = users(idx)
-            If (user.EditFlag = EEditFlag.Delete) Then
+            If (user.EditFlag = EEditFlag.Deleted) Then
                 'AuthNoが未設定の場合、Delete用の項目をセットする
                 '↓がTrueの場合は、登録されていないということよって削除ユーザーリストに追加をしない
                 If Not (user.AuthUserSetting.AuthNo Is Nothing _
@@ -1051,7 +1051,7 @@ Public Class CAuthDataUtility
         Dim resultBox As New DRADEVIO.bt.psa.v4.DataObjectV74.Device.Box.CUserBoxList
         For idx As Integer = 0 To trackInfoCollection.Count - 1
             Dim trackInfo As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CTrackInfo = trackInfoCollection(idx)
-            If (trackInfo.EditFlag = EEditFlag.Delete) Then
+            If (trackInfo.EditFlag = EEditFlag.Deleted) Then
                 'TrackIDが未設定の場合、Delete用の項目をセットする
                 '↓がTrueの場合は、登録されていないということよって削除ユーザーリストに追加をしない
                 If Not (trackInfo.TrackSetting.TrackID Is Nothing _
@@ -1090,7 +1090,7 @@ Public Class CAuthDataUtility
                 Dim track As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CTrackInfo = tracks(idx)
 
                 'Delete or Updateかチェック
-                If (track.EditFlag = EEditFlag.Delete) Then
+                If (track.EditFlag = EEditFlag.Deleted) Then
                     'AuthNoが未設定の場合、Delete用の項目をセットする
                     '↓がTrueの場合は、登録されていないということよって削除ユーザーリストに追加をしない
                     If (track.TrackSetting.TrackID Is Nothing _
@@ -1171,7 +1171,7 @@ Public Class CAuthDataUtility
                 user = appendUserList(idx)
 
                 'Insert or Updateかチェック
-                If (user.EditFlag = EEditFlag.Insert OrElse user.EditFlag = EEditFlag.Update) Then
+                If (user.EditFlag = EEditFlag.Appended OrElse user.EditFlag = EEditFlag.Modified) Then
                     'EmptyID不足の場合、Boxは作らない
                     If (Not user.AuthUserSetting.BoxNumberLimit.IsLimitOn _
                         OrElse (user.AuthUserSetting.BoxNumberLimit.IsLimitOn And user.AuthUserSetting.BoxNumberLimit.LimitValue > 0) _
@@ -1236,9 +1236,9 @@ Public Class CAuthDataUtility
     Public Shared Sub ForceChangeForFromAddress(ByVal OperationLevel As DRADEVIO.bt.psa.v4.DataObjectV74.Device.AdminSetting.Permanent.COperationLevel, _
                                                 ByVal BeforeAuthSetting As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CAuthSetting, _
                                                 ByVal AfterAuthSetting As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CAuthSetting)
-        If (BeforeAuthSetting.SimpleAuthenticateMode = EAuthModeSimple.Off _
-            OrElse BeforeAuthSetting.SimpleAuthenticateMode = EAuthModeSimple.NotSupport _
-            OrElse BeforeAuthSetting.SimpleAuthenticateMode = EAuthModeSimple.Invalid) Then
+        If (BeforeAuthSetting.SimpleAuthenticateMode = EAuthModeSimple.None _
+            OrElse BeforeAuthSetting.SimpleAuthenticateMode = EAuthModeSimple.ErrorMode _
+            OrElse BeforeAuthSetting.SimpleAuthenticateMode = EAuthModeSimple.ErrorMode) Then
             ' Only the setting from before the change is read. When simple authentication was off,
             ' unsupported or invalid, the from-address lock is set to "PriorityUserAddr".
             OperationLevel.FromAddressLock2 = "PriorityUserAddr"
@@ -1279,7 +1279,7 @@ Public Class CAuthDataUtility
                 track.TrackSetting.TrackID = "0"
             Else
                 Select Case track.EditFlag
-                    Case EEditFlag.Update, EEditFlag.Utility, EEditFlag.UtilityCardEvent, EEditFlag.UtilityBiometricEvent
+                    Case EEditFlag.Modified
                         ' セットする予定のトラック情報については、使用可能なTrackIDから除外する
                         If (Integer.TryParse(track.TrackSetting.TrackID, existTrackID)) Then
                             ' Tracks that keep their entry reserve their TrackID, so it is not
@@ -1294,7 +1294,7 @@ Public Class CAuthDataUtility
             track = tracks(idx)
 
             'Edit or Updateかチェック
-            If (track.EditFlag = EEditFlag.Update Or track.EditFlag = EEditFlag.Insert) Then
+            If (track.EditFlag = EEditFlag.Modified Or track.EditFlag = EEditFlag.Appended) Then
 
                 ' 新規トラックには空いている番号が入ってくる
                 If (track.TrackSetting.TrackID = "0" AndAlso trackIDList.Count > 0) Then

@@ -1,7 +1,16 @@
-Imports DRADEVIO.bt.psa.v4.BackupV71.MfpData.DeviceManagement
+' Shared by SdkLibV71 (163) and SdkLibV74 (134): each compiles this file with its version's symbol.
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
+#If SDKLIBV74 Then
+Imports DRADEVIO.bt.psa.v4.BackupV74.MfpData.DeviceManagement
+Imports BackupVxx = DRADEVIO.bt.psa.v4.BackupV74
+
+Namespace SdkLibV74.ComSequence
+#Else
+Imports DRADEVIO.bt.psa.v4.BackupV71.MfpData.DeviceManagement
+Imports BackupVxx = DRADEVIO.bt.psa.v4.BackupV71
 
 Namespace SdkLibV71.ComSequence
+#End If
     ''' <summary>
     ''' Converts plugin device management records into backup data objects.
     ''' </summary>
@@ -62,7 +71,7 @@ Namespace SdkLibV71.ComSequence
                 ' Maps the enum by member name, not by number. ToString gives the plugin name and
                 ' Parse looks up that name in the backup EFunction. A name the backup enum lacks
                 ' makes Enum.Parse throw ArgumentException.
-                m_AccessPermission.FunctionKind = DirectCast(System.Enum.Parse(GetType(BackupV71.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList(iLoop).FunctionKind.ToString), BackupV71.MfpData.DeviceManagement.CEnumDefine.EFunction)
+                m_AccessPermission.FunctionKind = DirectCast(System.Enum.Parse(GetType(BackupVxx.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList(iLoop).FunctionKind.ToString), BackupVxx.MfpData.DeviceManagement.CEnumDefine.EFunction)
                 m_AccessPermission.HavePermission = sourceList(iLoop).HavePermission
                 targetList.Add(m_AccessPermission)
             Next
@@ -79,7 +88,7 @@ Namespace SdkLibV71.ComSequence
             Dim m_LoadConfig As CLoadConfig
             For iLoop As Integer = 0 To sourceList.Count - 1
                 m_LoadConfig = New CLoadConfig
-                m_LoadConfig.FunctionKind = DirectCast(System.Enum.Parse(GetType(BackupV71.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList.Item(iLoop).FunctionKind.ToString), BackupV71.MfpData.DeviceManagement.CEnumDefine.EFunction)
+                m_LoadConfig.FunctionKind = DirectCast(System.Enum.Parse(GetType(BackupVxx.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList.Item(iLoop).FunctionKind.ToString), BackupVxx.MfpData.DeviceManagement.CEnumDefine.EFunction)
                 m_LoadConfig.CanOperate = sourceList.Item(iLoop).CanOperate
                 m_LoadConfig.DoLoad = sourceList.Item(iLoop).DoLoad
                 m_LoadConfig.DoWrite = sourceList.Item(iLoop).DoWrite
@@ -87,7 +96,7 @@ Namespace SdkLibV71.ComSequence
 
                 ' LoadOption is mapped by name like FunctionKind, so both ELoadOption enums must
                 ' share member names.
-                m_LoadConfig.LoadOption = DirectCast(System.Enum.Parse(GetType(BackupV71.MfpData.DeviceManagement.CEnumDefine.ELoadOption), sourceList.Item(iLoop).LoadOption.ToString), BackupV71.MfpData.DeviceManagement.CEnumDefine.ELoadOption)
+                m_LoadConfig.LoadOption = DirectCast(System.Enum.Parse(GetType(BackupVxx.MfpData.DeviceManagement.CEnumDefine.ELoadOption), sourceList.Item(iLoop).LoadOption.ToString), BackupVxx.MfpData.DeviceManagement.CEnumDefine.ELoadOption)
                 targetList.Add(m_LoadConfig)
             Next
             Return targetList

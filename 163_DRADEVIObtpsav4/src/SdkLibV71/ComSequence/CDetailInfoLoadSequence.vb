@@ -1,13 +1,24 @@
+' Shared by SdkLibV71 (163) and SdkLibV74 (134): each compiles this file with its version's symbol.
 Imports CommonSTD.BaseInfo
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+#If SDKLIBV74 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV74.Gui
+Imports DRADEVIO.bt.psa.v4.SdkLibV74.ComSequence
+Imports DRADEVIO.bt.psa.v4.DataObjectV74
+Imports DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth
+Imports DRADEVIO.bt.psa.v4.SdkLibV74.Converter
+
+Namespace SdkLibV74.ComSequence
+#Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV71.Gui
 Imports DRADEVIO.bt.psa.v4.SdkLibV71.ComSequence
 Imports DRADEVIO.bt.psa.v4.DataObjectV71
 Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth
-Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
-Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 Imports DRADEVIO.bt.psa.v4.SdkLibV71.Converter
 
 Namespace SdkLibV71.ComSequence
+#End If
     ''' <summary>
     ''' This loads device settings into a CDevice. The cache file is read first, then the selected
     ''' sections are read from the device and merged, and the device data is saved back to the

@@ -1,11 +1,18 @@
+' Shared by SdkLibV71 (163) and SdkLibV74 (134): each compiles this file with its version's symbol.
 Imports System.IO
 Imports System.Net.Sockets
 Imports System.Xml.XPath
 Imports ICSharpCode.SharpZipLib.Zip.Compression
 Imports DRADEVIO.OpenAPISDK.BaseLayer
+#If SDKLIBV74 Then
+Imports DataObjectVxx = DRADEVIO.bt.psa.v4.DataObjectV74
 
+Namespace SdkLibV74.ComSequence
+#Else
+Imports DataObjectVxx = DRADEVIO.bt.psa.v4.DataObjectV71
 
 Namespace SdkLibV71.ComSequence
+#End If
 Partial Public MustInherit Class CSdkSequence
 #Region "Member variable"
 
@@ -39,7 +46,7 @@ Partial Public MustInherit Class CSdkSequence
         Dim iRetry As Integer = 1000
         Dim strImageFile As String
 
-        Dim user As DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CUserInfo
+        Dim user As DataObjectVxx.Device.UserAuth.CUserInfo
         Dim strAuth As String
         strImageFile = ""
 
@@ -406,7 +413,7 @@ Partial Public MustInherit Class CSdkSequence
         'User機能サポートしていている場合はPublicはユーザ機能
         Try
             Select Case m_targetDevice.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount, DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
+                Case DataObjectVxx.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount, DataObjectVxx.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return False
             End Select
             Return True
@@ -420,7 +427,7 @@ Partial Public MustInherit Class CSdkSequence
     ''' <summary>
     ''' Gives exactly the same result as isUserAuthOnVLAN: True only for SimpleAuthUser.
     ''' </summary>
-    Protected Function isPublicOnVLAN(ByVal target As DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CAuthSetting) As Boolean
+    Protected Function isPublicOnVLAN(ByVal target As DataObjectVxx.Device.UserAuth.CAuthSetting) As Boolean
         If Not isUserAuthOnVLAN(target) Then
             Return False
         Else
@@ -428,8 +435,8 @@ Partial Public MustInherit Class CSdkSequence
         End If
     End Function
 
-    Protected Function isUserAuthOnVLAN(ByVal target As DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CAuthSetting) As Boolean
-        If target.SimpleAuthenticateMode = DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth Then
+    Protected Function isUserAuthOnVLAN(ByVal target As DataObjectVxx.Device.UserAuth.CAuthSetting) As Boolean
+        If target.SimpleAuthenticateMode = DataObjectVxx.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth Then
             Return True
         Else
             Return False
@@ -551,15 +558,15 @@ Partial Public MustInherit Class CSdkSequence
         Dim wellUse As String = "false"
         Try
             m_targetDevice.DeviceDataB02VLAN.Address.AbbrCollection = Nothing
-            m_targetDevice.DeviceDataB02VLAN.Address.AbbrCollection = New DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.CAbbrCollection
+            m_targetDevice.DeviceDataB02VLAN.Address.AbbrCollection = New DataObjectVxx.Device.Address.CAbbrCollection
 
             'MFPからのレスポンスが今は仮データのため、デバイス仕様データを使碁して、リストを初期化する。
-            Dim wTmp As DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.CAbbr
+            Dim wTmp As DataObjectVxx.Device.Address.CAbbr
             ' A MaxValue that is missing or not numeric throws here, and the method returns False
             ' with the list left empty.
             Dim intDefAbrCount As Integer = Integer.Parse(m_targetDevice.DeviceDataB02VLAN.Address.AbbrConfiguration.MaxValue)
             For i As Integer = 1 To intDefAbrCount
-                wTmp = New DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.CAbbr
+                wTmp = New DataObjectVxx.Device.Address.CAbbr
                 wTmp.SetDefault(True)
                 ' Default entries are numbered from 2001 (i = 1 gives "2001").
                 wTmp.AbbrNo = (i + 2000).ToString
@@ -619,14 +626,14 @@ Partial Public MustInherit Class CSdkSequence
             'MFPからのレスポンスが今は仮データのため、デバイス仕様データを使碁して、リストを初期化する。
 
             m_targetDevice.DeviceDataB02VLAN.Address.GroupAbbrCollection = Nothing
-            m_targetDevice.DeviceDataB02VLAN.Address.GroupAbbrCollection = New DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.CGroupAbbrCollection
+            m_targetDevice.DeviceDataB02VLAN.Address.GroupAbbrCollection = New DataObjectVxx.Device.Address.CGroupAbbrCollection
 
             'MFPからのレスポンスが今は仮データのため、デバイス仕様データを使碁して、リストを初期化する。
-            Dim wTmp As DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.CGroupAbbr
+            Dim wTmp As DataObjectVxx.Device.Address.CGroupAbbr
             Dim intDefAbrCount As Integer = Integer.Parse(m_targetDevice.DeviceDataB02VLAN.Address.GroupAbbrConfiguration.MaxValue)
 
             For i As Integer = 1 To intDefAbrCount
-                wTmp = New DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.CGroupAbbr
+                wTmp = New DataObjectVxx.Device.Address.CGroupAbbr
                 wTmp.SetDefault(True)
                 ' Default group entries are numbered from 101 (i = 1 gives "101").
                 wTmp.GroupAbbrNo = (i + 100).ToString

@@ -1,7 +1,16 @@
+' Shared by SdkLibV71 (163) and SdkLibV74 (134): each compiles this file with its version's symbol.
+#If SDKLIBV74 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV74
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV71
+#End If
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 
+#If SDKLIBV74 Then
+Namespace SdkLibV74.ComSequence
+#Else
 Namespace SdkLibV71.ComSequence
+#End If
 
     ''' <summary>
     ''' 通信シーケンスの共通インターフェース: FCommonProgress が別スレッドで Execute を実行し、

@@ -1,7 +1,12 @@
+' Shared by SdkLibV71 (163) and SdkLibV74 (134): each compiles this file with its version's symbol.
 Imports System.Windows.Forms
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 
+#If SDKLIBV74 Then
+Namespace SdkLibV74.Gui
+#Else
 Namespace SdkLibV71.Gui
+#End If
 
     ''' <summary>
     ''' 管理者パスワード再入力画面: OK で入力したパスワードを DeviceManagementInfo の写しに設定する。

@@ -1,7 +1,14 @@
+' Shared by SdkLibV71 (163) and SdkLibV74 (134): each compiles this file with its version's symbol.
 Imports System.Windows.Forms
+#If SDKLIBV74 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV74.Logger
+
+Namespace SdkLibV74.Gui
+#Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV71.Logger
 
 Namespace SdkLibV71.Gui
+#End If
 
     ''' <summary>
     ''' 確認ダイアログ共通の配置: 機器情報のラベル、入力欄、ボタンを上から順に並べ、

@@ -1,9 +1,17 @@
+' Shared by SdkLibV71 (163) and SdkLibV74 (134): each compiles this file with its version's symbol.
 Imports System.Threading
 Imports System.Windows.Forms
+#If SDKLIBV74 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV74.ComSequence
+Imports DRADEVIO.bt.psa.v4.SdkLibV74.Logger
+
+Namespace SdkLibV74.Gui
+#Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV71.ComSequence
 Imports DRADEVIO.bt.psa.v4.SdkLibV71.Logger
 
 Namespace SdkLibV71.Gui
+#End If
 
     ''' <summary>
     ''' 通信中のモーダル進捗画面: 表示されると ComExecutable.Execute を別スレッドで実行し、

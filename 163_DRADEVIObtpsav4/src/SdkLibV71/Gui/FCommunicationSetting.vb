@@ -1,7 +1,12 @@
+' Shared by SdkLibV71 (163) and SdkLibV74 (134): each compiles this file with its version's symbol.
 Imports System.Windows.Forms
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 
+#If SDKLIBV74 Then
+Namespace SdkLibV74.Gui
+#Else
 Namespace SdkLibV71.Gui
+#End If
 
     ''' <summary>
     ''' 通信設定画面: 機器の OpenAPI ユーザー名とパスワードを入力し、DeviceManagementInfoData の写しに設定する。

@@ -1,6 +1,11 @@
+' Shared by SdkLibV71 (163) and SdkLibV74 (134): each compiles this file with its version's symbol.
 Imports System.Windows.Forms
 
+#If SDKLIBV74 Then
+Namespace SdkLibV74.Gui
+#Else
 Namespace SdkLibV71.Gui
+#End If
 
     ''' <summary>
     ''' SSL 証明書確認画面: 機器の証明書(発行者、サブジェクト、有効期間)を示し、Yes/No で答える。

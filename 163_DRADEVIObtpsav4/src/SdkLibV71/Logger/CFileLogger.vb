@@ -1,7 +1,12 @@
+' Shared by SdkLibV71 (163) and SdkLibV74 (134): each compiles this file with its version's symbol.
 Imports System.IO
 Imports System.Text
 
+#If SDKLIBV74 Then
+Namespace SdkLibV74.Logger
+#Else
 Namespace SdkLibV71.Logger
+#End If
 
     ''' <summary>
     ''' ログフォルダのファイルへ追記するロガー。Close 後の出力は同じファイルを開き直して追記する。
@@ -28,7 +33,7 @@ Namespace SdkLibV71.Logger
             Write(String.Format("[{0}] {1}", tag, xml))
         End Sub
 
-        Public Sub log(ByVal fileName As String, ByVal tag As String, ByVal message As String) Implements ILogger.log
+        Public Sub log(ByVal fileName As String, ByVal tag As String, Optional ByVal message As String = "") Implements ILogger.log
             Write(String.Format("[{0}] {1} {2}", tag, fileName, message))
         End Sub
 

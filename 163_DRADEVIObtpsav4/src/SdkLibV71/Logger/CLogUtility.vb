@@ -1,4 +1,9 @@
+' Shared by SdkLibV71 (163) and SdkLibV74 (134): each compiles this file with its version's symbol.
+#If SDKLIBV74 Then
+Namespace SdkLibV74.Logger
+#Else
 Namespace SdkLibV71.Logger
+#End If
 
     Public Class CLogUtility
 

@@ -1,9 +1,14 @@
+' Shared by SdkLibV71 (163) and SdkLibV74 (134): each compiles this file with its version's symbol.
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports System.Resources
 Imports System.Text.RegularExpressions
 
+#If SDKLIBV74 Then
+Namespace SdkLibV74.Logger
+#Else
 Namespace SdkLibV71.Logger
+#End If
 ''' <summary>
 ''' Fills texts and tooltips of forms, user controls and ListViews from the project resources. Keys
 ''' are built from type full names and control names, and dots become underscores before lookup.
@@ -11,7 +16,11 @@ Namespace SdkLibV71.Logger
 Public Class CResourceUtility
 
 #Region "定数"
+#If SDKLIBV74 Then
+    Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.SdkLibV74.Message."        '特定のキーからリソース値を得る場合の初期化
+#Else
     Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.SdkLibV71.Message."        '特定のキーからリソース値を得る場合の初期化
+#End If
     Private Const NOT_TARGET_SUFFIX As String = "_No"
     Private Shared guiclassNames As ArrayList
     Private Shared myDefault As Boolean
@@ -272,7 +281,7 @@ Public Class CResourceUtility
 
         ' Nothing or an empty namespace falls back to a fixed message namespace.
         If baseNameSpace Is Nothing OrElse baseNameSpace.Equals(String.Empty) = True Then
-            resourceId = "DRADEVIO.bt.psa.v4.SdkLibV71.Message.Message." & _MessageId
+            resourceId = DEFAULT_NAMESPACE & "Message." & _MessageId
         Else
             resourceId = baseNameSpace & ".Message." & _MessageId
         End If

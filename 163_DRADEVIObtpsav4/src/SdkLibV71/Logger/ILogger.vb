@@ -1,4 +1,9 @@
+' Shared by SdkLibV71 (163) and SdkLibV74 (134): each compiles this file with its version's symbol.
+#If SDKLIBV74 Then
+Namespace SdkLibV74.Logger
+#Else
 Namespace SdkLibV71.Logger
+#End If
 
     ''' <summary>
     ''' 通信ログの出力先
@@ -9,7 +14,7 @@ Namespace SdkLibV71.Logger
         ''' <summary>送受信したXMLを出力する</summary>
         Sub XmlLog(ByVal tag As String, ByVal xml As String)
         ''' <summary>添付ファイルの名前を出力する</summary>
-        Sub log(ByVal fileName As String, ByVal tag As String, ByVal message As String)
+        Sub log(ByVal fileName As String, ByVal tag As String, Optional ByVal message As String = "")
         ''' <summary>ユーザー向けの処理結果を出力する(lev: I=成功, E=失敗)</summary>
         Sub UserLog(ByVal hostAddress As String, ByVal modelName As String, ByVal message As String, ByVal lev As String)
         Sub LogHeader(ByVal title As String)

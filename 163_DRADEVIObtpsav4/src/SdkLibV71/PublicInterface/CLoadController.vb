@@ -1,10 +1,19 @@
-Imports DRADEVIO.bt.psa.v4.SdkLibV71.ComSequence
-Imports DRADEVIO.bt.psa.v4.SdkLibV71.Gui
+' Shared by SdkLibV71 (163) and SdkLibV74 (134): each compiles this file with its version's symbol.
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+#If SDKLIBV74 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV74.ComSequence
+Imports DRADEVIO.bt.psa.v4.SdkLibV74.Gui
+Imports DRADEVIO.bt.psa.v4.DataObjectV74
+
+Namespace SdkLibV74.PublicInterface
+#Else
+Imports DRADEVIO.bt.psa.v4.SdkLibV71.ComSequence
+Imports DRADEVIO.bt.psa.v4.SdkLibV71.Gui
 Imports DRADEVIO.bt.psa.v4.DataObjectV71
 
 Namespace SdkLibV71.PublicInterface
+#End If
 ''' <summary>
 ''' Loads a device's detailed settings through CDetailInfoLoadSequence behind a cancellable modal
 ''' progress dialog.

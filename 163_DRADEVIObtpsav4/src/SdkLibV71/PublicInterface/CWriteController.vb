@@ -1,9 +1,18 @@
+' Shared by SdkLibV71 (163) and SdkLibV74 (134): each compiles this file with its version's symbol.
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+#If SDKLIBV74 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV74.ComSequence
+Imports DRADEVIO.bt.psa.v4.SdkLibV74.Gui
+Imports DRADEVIO.bt.psa.v4.DataObjectV74
+
+Namespace SdkLibV74.PublicInterface
+#Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV71.ComSequence
 Imports DRADEVIO.bt.psa.v4.SdkLibV71.Gui
-Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 Imports DRADEVIO.bt.psa.v4.DataObjectV71
 
 Namespace SdkLibV71.PublicInterface
+#End If
 ''' <summary>
 ''' Writes detailed settings to the target device through CDetailInfoWriteSequence behind a modal
 ''' progress dialog.

@@ -236,6 +236,17 @@ Namespace Address.Parameter
             myFeedDirection = FeedDirection_SEF
         End Sub
 
+        ''' <summary>
+        ''' Default for the A4 Sparrow models: the size is A4, as in SetDefaultForA4, while automatic
+        ''' detection stays on as in SetDefault.
+        ''' </summary>
+        Public Sub SetDefaultForSparrow()
+            myAutoInfo = CStr(True)
+            mySizeCode = SizeCode_A4
+            myDimension.SetDefault()
+            myFeedDirection = FeedDirection_SEF
+        End Sub
+
 #End Region
 
 #Region "Property"

@@ -1,7 +1,14 @@
+' Shared by SdkLibV71 (163) and SdkLibV74 (134): each compiles this file with its version's symbol.
 Imports System.Windows.Forms
+#If SDKLIBV74 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV74.Logger
+
+Namespace SdkLibV74.Gui.Utility
+#Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV71.Logger
 
 Namespace SdkLibV71.Gui.Utility
+#End If
 
     ''' <summary>
     ''' メッセージID(リソース DRADEVIO.bt.psa.v4.SdkLibV71.Message.&lt;ID&gt;)のメッセージボックス。
