@@ -35,9 +35,28 @@ Namespace plugin.loader
             Return FindTypes(pluginFolder, Function(candidate) candidate.IsClass AndAlso Not candidate.IsAbstract AndAlso GetType(T).IsAssignableFrom(candidate)).ConvertAll(Function(found) CType(Activator.CreateInstance(found), T))
         End Function
 
+        ''' <summary>The folders searched by ResolveFromPluginFolders, in the order they were loaded.</summary>
+        Private Shared ReadOnly ResolveFolders As New List(Of String)
+
+        ''' <summary>
+        ''' An assembly that the program's folder and config don't give is the one of that name in a plugin folder,
+        ''' whatever version is asked for: the program's .exe.config holds no binding redirects for what its plugins
+        ''' bring (a preserialized resource names its reader in System.Resources.Extensions 4.0.0.0, and the plugins
+        ''' ship 8.0 in the runtime folder).
+        ''' </summary>
+        Private Shared Function ResolveFromPluginFolders(ByVal sender As Object, ByVal args As ResolveEventArgs) As Assembly
+            For Each folder As String In ResolveFolders
+                Dim fileName As String = Path.Combine(folder, New AssemblyName(args.Name).Name & ".dll")
+                If File.Exists(fileName) Then Return Assembly.LoadFrom(fileName)
+            Next
+            Return Nothing
+        End Function
+
         Private Shared Function FindTypes(ByVal pluginFolder As String, ByVal match As Func(Of Type, Boolean)) As List(Of Type)
             Dim result As New List(Of Type)
             If Not Directory.Exists(pluginFolder) Then Return result
+            If ResolveFolders.Count = 0 Then AddHandler AppDomain.CurrentDomain.AssemblyResolve, AddressOf ResolveFromPluginFolders
+            If Not ResolveFolders.Contains(pluginFolder) Then ResolveFolders.Add(pluginFolder)
             For Each fileName As String In Directory.GetFiles(pluginFolder, "*.dll")
                 Dim types As Type()
                 Try
