@@ -86,6 +86,8 @@ Namespace SdkLibV322.ComSequence
 
             Dim i As Integer
             For i = 0 To sourceList.Count - 1
+                ' The program passes a LoadConfig for every function; BackupV322 names fewer, and the others have no place here.
+                If Not [Enum].IsDefined(GetType(BackupV322.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList.Item(i).FunctionKind.ToString()) Then Continue For
                 tmp = New BackupV322.MfpData.DeviceManagement.CLoadConfig
 
                 tmp.FunctionKind = [Enum].Parse(GetType(BackupV322.MfpData.DeviceManagement.CEnumDefine.EFunction), _

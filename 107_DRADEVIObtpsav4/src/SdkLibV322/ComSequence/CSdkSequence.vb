@@ -464,7 +464,7 @@ Namespace SdkLibV322.ComSequence
 
 
             Set(ByVal value As Integer)
-                Me.Fault.faultcode = value
+                If m_Fault IsNot Nothing Then m_Fault.faultcode = value
             End Set
         End Property
 
