@@ -350,7 +350,8 @@ Namespace Global.DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
         End Enum
 
         ''' <summary>
-        ''' Where the data of a function is read from.
+        ''' Where the data of a function is read from: the device, or the data kept from the last
+        ''' access (FromFile; the function plug-ins stop a device that has none).
         ''' </summary>
         Public Enum ELoadOption
             Device = FromDevice
@@ -400,14 +401,14 @@ Namespace Global.DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
             [Select] = FromDevice
             Setting = FromDevice
             Force = FromDevice
-            Circumvention = FromDevice
-            LOAD_LASTACCESS = FromDevice
             DeviceAndLocalFile = FromDevice
             DeviceDataUpdate = FromDevice
             ExportIncludeHide = FromDevice
             ManagedFromSameFWVersion = FromDevice
             PasswordOrNothing = FromDevice
+            LOAD_LASTACCESS = FromFile
             FromFile = 1
+            Circumvention = FromFile
         End Enum
 
         ''' <summary>

@@ -39,15 +39,19 @@ Public Class BulkCopyPlusTests
         Directory.Delete(m_Folder, True)
     End Sub
 
-    ''' <summary>The device list as the host hands it over (devices opened before): the source first, then the destination.</summary>
-    Private Function DeviceList() As CDeviceManagementInfoCollection
+    ''' <summary>
+    ''' The device list as the host hands it over: the source first, then the destination (opened
+    ''' before, its last access stamped). The source's last access is sourceLastAccess, the zero
+    ''' date for a device never opened.
+    ''' </summary>
+    Private Function DeviceList(ByVal sourceLastAccess As Date) As CDeviceManagementInfoCollection
         Dim list As New CDeviceManagementInfoCollection
         For Each device As OpenApiDevice.DeviceServer In {m_Source, m_Destination}
             Dim info As New CDeviceManagementInfo With {.HostAddress = "127.0.0.1:" & device.Port, .RegisterName = "stand-in " & list.Count, .TypeOfNetwork = "-"}
             info.AdminInfo.Password = ADMIN_PASSWORD
             info.AdminInfo.SavePassword = True
             For Each func As CEnumDefine.EFunction In [Enum].GetValues(GetType(CEnumDefine.EFunction)).Cast(Of CEnumDefine.EFunction).Distinct()
-                info.LoadConfigList.Add(New CLoadConfig(func) With {.DoLoad = False, .LoadOption = CEnumDefine.ELoadOption.LoadFromDevice, .LastAccessDate = Date.Today})
+                info.LoadConfigList.Add(New CLoadConfig(func) With {.DoLoad = False, .LastAccessDate = If(device Is m_Source, sourceLastAccess, Date.Today)})
             Next
             list.Add(info)
         Next
@@ -55,8 +59,8 @@ Public Class BulkCopyPlusTests
     End Function
 
     ''' <summary>Runs the wizard as the menu does, the host handing each device its plug-in; returns the access reports.</summary>
-    Private Function RunWizard(ByVal driver As WizardDriver) As List(Of String)
-        Dim wizard As New CWizardControl(DeviceList(), Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption)
+    Private Function RunWizard(ByVal driver As WizardDriver, ByVal sourceLastAccess As Date) As List(Of String)
+        Dim wizard As New CWizardControl(DeviceList(sourceLastAccess), Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption)
         Dim reports As New List(Of String)
         AddHandler wizard.OnGetPlugin, Sub(info As CDeviceManagementInfo, ByRef plugin As AbstractDevicePlugin)
                                            plugin = New CiOpPh20Plugin With {.DataFolderPath = m_Folder & Path.DirectorySeparatorChar, .LogFolderPath = m_Folder, .CryptoKey = "bulk-copy-tests", .TargetDeviceManagementInfo = info}
@@ -83,7 +87,7 @@ Public Class BulkCopyPlusTests
     <Fact>
     Public Sub TheSourcesAddressBookIsWrittenToTheDestination()
         Using driver As New WizardDriver
-            Dim reports As List(Of String) = RunWizard(driver)
+            Dim reports As List(Of String) = RunWizard(driver, Date.Today)
             Assert.Equal({"SelectSourceDevicePanel", "ConnectSourceDevicePanel", "SelectDestinationDevicePanel", "ConnectDestinationDevicePanel", "WriteStartPanel", "CompleteWizardPanel"}, driver.Pages)
             ' source loaded, destination checked, destination written
             Assert.Equal({"stand-in 0:0", "stand-in 1:0", "stand-in 1:0"}, reports)
@@ -91,12 +95,27 @@ Public Class BulkCopyPlusTests
         Assert.Equal({"Sales", "Support", "Accounts"}, AbbrNames(m_Destination))
     End Sub
 
+    ''' <summary>
+    ''' The host has every function read from the device: the source page lets a source pass that
+    ''' the host has opened before as well as one it has never opened (no last access).
+    ''' </summary>
+    <Fact>
+    Public Sub ASourceOpenedBeforeOrNeverPassesTheSourcePage()
+        For Each lastAccess As Date In {Date.Today, New Date}
+            Using driver As New WizardDriver
+                RunWizard(driver, lastAccess)
+                Assert.Empty(driver.Messages)
+                Assert.Equal("ConnectSourceDevicePanel", driver.Pages(1))
+            End Using
+        Next
+    End Sub
+
     <Fact>
     Public Sub ADestinationLockedByAnotherJobIsNotWrittenAndReportedFailed()
         Dim other As New AppRequest.AppRequest("127.0.0.1:" & m_Destination.Port, 0, False, "", "", New DataModels.ExVersion With {.Major = 3, .Minor = 2})
         other.Request("AppReqEnterDeviceLock", 0, 0, "<AppReqEnterDeviceLock><OperatorInfo><AuthKey>" & Login(other) & "</AuthKey></OperatorInfo><LockType>DownloadLock</LockType></AppReqEnterDeviceLock>")
         Using driver As New WizardDriver
-            Dim reports As List(Of String) = RunWizard(driver)
+            Dim reports As List(Of String) = RunWizard(driver, Date.Today)
             Assert.Equal({"stand-in 0:0", "stand-in 1:0", "stand-in 1:-3"}, reports)
         End Using
         Assert.Empty(AbbrNames(m_Destination))
