@@ -43,5 +43,13 @@ Namespace V31toV30.Address
             Return v3.DataConvertV31.UnityToUnity.V31toV30.Address.CAbbr.ConvertItem(source, dest)
 		End Function 'ConvertItem
 
+		''' <summary>
+		''' コンバート処理
+		''' </summary>
+		Public Shared Function Convert(sourceList As DRADEVIO.bt.psa.v3.DataObjectV31.Device.Address.CAbbrCollection) As DRADEVIO.bt.psa.v3.DataObjectV30.Device.Address.CAbbrCollection
+			' Forwards to the v3 converter.
+			Return v3.DataConvertV31.UnityToUnity.V31toV30.Address.CAbbr.Convert(sourceList)
+		End Function 'Convert
+
 	End Class
 End Namespace

@@ -1,6 +1,8 @@
-' Shared by the v4 SdkLibs: SdkLibV322 (107) compiles this file too, with SDKLIBV322 defined.
+' Shared by the v4 SdkLibs: SdkLibV322 (107) and SdkLibV40 compile this file too, with SDKLIBV322 or SDKLIBV40 defined.
 #If SDKLIBV322 Then
 Namespace SdkLibV322.Gui
+#ElseIf SDKLIBV40 Then
+Namespace SdkLibV40.Gui
 #Else
 Namespace SdkLibV34.Gui
 #End If
