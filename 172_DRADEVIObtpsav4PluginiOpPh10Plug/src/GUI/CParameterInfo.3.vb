@@ -324,25 +324,25 @@ Namespace GUI
             ' myEditModeString must hold at least seven entries, since index 6 is read below.
             ' Index 3 is never read by this method.
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.RegsterEditFlag
+                Case CEnumDefine.EEditFlag.Appended
                     '追加のラベル出力
                     Return myEditModeString(0)
-                Case CEnumDefine.EEditFlag.ChangeEditFlag
+                Case CEnumDefine.EEditFlag.Modified
                     '編集中のラベルの出力
                     Return myEditModeString(1)
-                Case CEnumDefine.EEditFlag.DeleteEditFlag
+                Case CEnumDefine.EEditFlag.Deleted
                     '削除のラベルの出力
                     Return myEditModeString(2)
                 ' An unedited item shows an empty label rather than an entry from
                 ' myEditModeString.
-                Case CEnumDefine.EEditFlag.NoEditFlag
+                Case CEnumDefine.EEditFlag.Registered
                     '初期状態のラベルの出力
                     Return ""
-                Case CEnumDefine.EEditFlag.CheckStateEditFlag
+                Case CEnumDefine.EEditFlag.NotRegistered
                     Return myEditModeString(4)
-                Case CEnumDefine.EEditFlag.AddChangeEditFlag
+                Case CEnumDefine.EEditFlag.OnError
                     Return myEditModeString(5)
-                Case CEnumDefine.EEditFlag.ChangeErrorEditFlag
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return myEditModeString(6)
                 ' Any flag not listed above falls through to the empty string below, the same as
                 ' NoEditFlag.

@@ -1045,7 +1045,7 @@ Namespace GUI
 
                 ' When admin settings were not loaded, the flag is forced to Error_Correction
                 ' before the edited and error checks below read it.
-                eAdminUpdate = EEditFlag.Error_Correction
+                eAdminUpdate = EEditFlag.OnError
 
             End If
             myFDeviceView.SetMenuEnabled()
@@ -1096,7 +1096,7 @@ Namespace GUI
 
                 ' Without loaded admin settings, the flag is forced to Error_Correction, as in
                 ' UpdateTree.
-                eAdminUpdate = EEditFlag.Error_Correction
+                eAdminUpdate = EEditFlag.OnError
 
             End If
             myFDeviceView.SetMenuEnabled()

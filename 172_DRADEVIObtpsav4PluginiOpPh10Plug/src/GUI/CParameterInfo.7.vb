@@ -65,11 +65,11 @@ Namespace GUI
                 ' Error takes precedence over edited, so a parent with one failing child and one
                 ' edited child shows the error mark.
                 If Me.IsAuthSettingError Then
-                    Call SetNodeText(NodeType.OnError, CiOpPh10PluginTypes.FunctionTreeNodeType.Auth_AuthSetting)
+                    Call SetNodeText(NodeType.OnError, CiOpPh10PluginTypes.FunctionTreeNodeType.AuthRootType)
                 ElseIf Me.IsAuthSettingEdited Then
-                    Call SetNodeText(NodeType.Edited, CiOpPh10PluginTypes.FunctionTreeNodeType.Auth_AuthSetting)
+                    Call SetNodeText(NodeType.Edited, CiOpPh10PluginTypes.FunctionTreeNodeType.AuthRootType)
                 Else
-                    Call SetNodeText(NodeType.Normal, CiOpPh10PluginTypes.FunctionTreeNodeType.Auth_AuthSetting)
+                    Call SetNodeText(NodeType.Normal, CiOpPh10PluginTypes.FunctionTreeNodeType.AuthRootType)
                 End If
             Catch ex As Exception
             Finally
@@ -85,10 +85,10 @@ Namespace GUI
             ' The flag arrays are indexed by the enum value itself, not by the position
             ' NodeToIndex finds. Each FunctionTreeNodeType value used here must therefore be a
             ' valid index into myIsErrorNode and myIsEditedNode.
-            If Me.myIsErrorNode(CiOpPh10PluginTypes.FunctionTreeNodeType.Auth_AuthSetting) _
-                OrElse Me.myIsErrorNode(CiOpPh10PluginTypes.FunctionTreeNodeType.Auth_AuthMode_Server) _
-                OrElse Me.myIsErrorNode(CiOpPh10PluginTypes.FunctionTreeNodeType.Auth_Track) _
-                OrElse Me.myIsErrorNode(CiOpPh10PluginTypes.FunctionTreeNodeType.Auth_User) Then
+            If Me.myIsErrorNode(CiOpPh10PluginTypes.FunctionTreeNodeType.AuthRootType) _
+                OrElse Me.myIsErrorNode(CiOpPh10PluginTypes.FunctionTreeNodeType.AuthModeServerType) _
+                OrElse Me.myIsErrorNode(CiOpPh10PluginTypes.FunctionTreeNodeType.AuthAccountType) _
+                OrElse Me.myIsErrorNode(CiOpPh10PluginTypes.FunctionTreeNodeType.AuthUserType) Then
                 Return True
             Else
                 Return False
@@ -102,10 +102,10 @@ Namespace GUI
         Private Function IsAuthSettingEdited() As Boolean
             ' Tests the same four nodes as the error test. The edited mark shows only when none of
             ' them is in error, because UpdateAuthTree checks errors first.
-            If Me.myIsEditedNode(CiOpPh10PluginTypes.FunctionTreeNodeType.Auth_AuthSetting) _
-                OrElse Me.myIsEditedNode(CiOpPh10PluginTypes.FunctionTreeNodeType.Auth_AuthMode_Server) _
-                OrElse Me.myIsEditedNode(CiOpPh10PluginTypes.FunctionTreeNodeType.Auth_Track) _
-                OrElse Me.myIsEditedNode(CiOpPh10PluginTypes.FunctionTreeNodeType.Auth_User) Then
+            If Me.myIsEditedNode(CiOpPh10PluginTypes.FunctionTreeNodeType.AuthRootType) _
+                OrElse Me.myIsEditedNode(CiOpPh10PluginTypes.FunctionTreeNodeType.AuthModeServerType) _
+                OrElse Me.myIsEditedNode(CiOpPh10PluginTypes.FunctionTreeNodeType.AuthAccountType) _
+                OrElse Me.myIsEditedNode(CiOpPh10PluginTypes.FunctionTreeNodeType.AuthUserType) Then
                 Return True
             Else
                 Return False
@@ -121,9 +121,9 @@ Namespace GUI
             ' Sets flags only and leaves the node text alone. Auth_AuthSetting is also the parent
             ' node, and UpdateAuthTree sets its text from all four flags.
             If CAuthSetting.IsError(objAuthSetting) Then
-                Me.myIsErrorNode(CiOpPh10PluginTypes.FunctionTreeNodeType.Auth_AuthSetting) = True
+                Me.myIsErrorNode(CiOpPh10PluginTypes.FunctionTreeNodeType.AuthRootType) = True
             ElseIf CAuthSetting.IsEdited(objAuthSetting) Then
-                Me.myIsEditedNode(CiOpPh10PluginTypes.FunctionTreeNodeType.Auth_AuthSetting) = True
+                Me.myIsEditedNode(CiOpPh10PluginTypes.FunctionTreeNodeType.AuthRootType) = True
             End If
         End Sub
 
@@ -134,7 +134,7 @@ Namespace GUI
         ''' <remarks>Refactored : 2010/01/22</remarks>
         Private Sub CheckTrackUpdate(ByVal objTrackCollection As Device.UserAuth.CTrackInfoCollection)
             ' The enum value serves as the index into both the flag arrays and FunctionNodeArray.
-            Dim intIndex As Integer = CiOpPh10PluginTypes.FunctionTreeNodeType.Auth_Track
+            Dim intIndex As Integer = CiOpPh10PluginTypes.FunctionTreeNodeType.AuthAccountType
             ' Error is tested before edit, so a collection that is both gets only the error flag
             ' and the error mark. The other check routines follow the same rule.
             If CTrack.IsError(objTrackCollection) Then
@@ -154,7 +154,7 @@ Namespace GUI
         ''' <param name="objUserCollection">The auth user information</param>
         ''' <remarks>Refactored : 2010/01/22</remarks>
         Private Sub CheckUserUpdate(ByVal objUserCollection As Device.UserAuth.CUserInfoCollection)
-            Dim intIndex As Integer = CiOpPh10PluginTypes.FunctionTreeNodeType.Auth_User
+            Dim intIndex As Integer = CiOpPh10PluginTypes.FunctionTreeNodeType.AuthUserType
             If CUser.IsError(objUserCollection) Then
                 Me.SetNodeText(NodeType.OnError, intIndex)
                 Me.myIsErrorNode(intIndex) = True
@@ -172,7 +172,7 @@ Namespace GUI
         ''' <param name="objServerSetting">The auth server setting information</param>
         ''' <remarks>Refactored : 2010/02/26</remarks>
         Private Sub CheckAuthServerSettingUpdate(ByVal objServerSetting As Device.UserAuth.Parameter.CServerSetting)
-            Dim intIndex As Integer = CiOpPh10PluginTypes.FunctionTreeNodeType.Auth_AuthMode_Server
+            Dim intIndex As Integer = CiOpPh10PluginTypes.FunctionTreeNodeType.AuthModeServerType
             If CAuthServerSetting.IsError(objServerSetting) Then
                 Me.SetNodeText(NodeType.OnError, intIndex)
                 Me.myIsErrorNode(intIndex) = True
@@ -206,11 +206,11 @@ Namespace GUI
                     CheckPrefixSuffixUpdate(.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList, .DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList)
                 End With
                 If Me.IsAddressSettingError Then
-                    Call SetNodeText(NodeType.OnError, CiOpPh10PluginTypes.FunctionTreeNodeType.Addr_AddressSetting)
+                    Call SetNodeText(NodeType.OnError, CiOpPh10PluginTypes.FunctionTreeNodeType.AddressRootType)
                 ElseIf Me.IsAddressSettingEdited Then
-                    Call SetNodeText(NodeType.Edited, CiOpPh10PluginTypes.FunctionTreeNodeType.Addr_AddressSetting)
+                    Call SetNodeText(NodeType.Edited, CiOpPh10PluginTypes.FunctionTreeNodeType.AddressRootType)
                 Else
-                    Call SetNodeText(NodeType.Normal, CiOpPh10PluginTypes.FunctionTreeNodeType.Addr_AddressSetting)
+                    Call SetNodeText(NodeType.Normal, CiOpPh10PluginTypes.FunctionTreeNodeType.AddressRootType)
                 End If
             Catch ex As Exception
             Finally
@@ -224,12 +224,12 @@ Namespace GUI
         Private Function IsAddressSettingError() As Boolean
             ' Addr_AddressSetting reflects any of its six children. Unlike the authentication
             ' parent, its own flag is not part of the test.
-            If Me.myIsErrorNode(CiOpPh10PluginTypes.FunctionTreeNodeType.Addr_Abbr) _
-                OrElse Me.myIsErrorNode(CiOpPh10PluginTypes.FunctionTreeNodeType.Addr_GroupAbbr) _
-                OrElse Me.myIsErrorNode(CiOpPh10PluginTypes.FunctionTreeNodeType.Addr_ProgramKey) _
-                OrElse Me.myIsErrorNode(CiOpPh10PluginTypes.FunctionTreeNodeType.Addr_Subject) _
-                OrElse Me.myIsErrorNode(CiOpPh10PluginTypes.FunctionTreeNodeType.Addr_Content) _
-                OrElse Me.myIsErrorNode(CiOpPh10PluginTypes.FunctionTreeNodeType.Addr_Prefix_Suffix) Then
+            If Me.myIsErrorNode(CiOpPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType) _
+                OrElse Me.myIsErrorNode(CiOpPh10PluginTypes.FunctionTreeNodeType.AddressGroupType) _
+                OrElse Me.myIsErrorNode(CiOpPh10PluginTypes.FunctionTreeNodeType.AddressProgramType) _
+                OrElse Me.myIsErrorNode(CiOpPh10PluginTypes.FunctionTreeNodeType.AddressTitleType) _
+                OrElse Me.myIsErrorNode(CiOpPh10PluginTypes.FunctionTreeNodeType.AddressTextType) _
+                OrElse Me.myIsErrorNode(CiOpPh10PluginTypes.FunctionTreeNodeType.AddressPrefixSuffixType) Then
 
                 Return True
             Else
@@ -242,12 +242,12 @@ Namespace GUI
         ''' </summary>
         ''' <remarks>Refactored : 2010/03/01</remarks>
         Private Function IsAddressSettingEdited() As Boolean
-            If Me.myIsEditedNode(CiOpPh10PluginTypes.FunctionTreeNodeType.Addr_Abbr) _
-                OrElse Me.myIsEditedNode(CiOpPh10PluginTypes.FunctionTreeNodeType.Addr_GroupAbbr) _
-                OrElse Me.myIsEditedNode(CiOpPh10PluginTypes.FunctionTreeNodeType.Addr_ProgramKey) _
-                OrElse Me.myIsEditedNode(CiOpPh10PluginTypes.FunctionTreeNodeType.Addr_Subject) _
-                OrElse Me.myIsEditedNode(CiOpPh10PluginTypes.FunctionTreeNodeType.Addr_Content) _
-                OrElse Me.myIsEditedNode(CiOpPh10PluginTypes.FunctionTreeNodeType.Addr_Prefix_Suffix) Then
+            If Me.myIsEditedNode(CiOpPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType) _
+                OrElse Me.myIsEditedNode(CiOpPh10PluginTypes.FunctionTreeNodeType.AddressGroupType) _
+                OrElse Me.myIsEditedNode(CiOpPh10PluginTypes.FunctionTreeNodeType.AddressProgramType) _
+                OrElse Me.myIsEditedNode(CiOpPh10PluginTypes.FunctionTreeNodeType.AddressTitleType) _
+                OrElse Me.myIsEditedNode(CiOpPh10PluginTypes.FunctionTreeNodeType.AddressTextType) _
+                OrElse Me.myIsEditedNode(CiOpPh10PluginTypes.FunctionTreeNodeType.AddressPrefixSuffixType) Then
 
                 Return True
             Else
@@ -262,7 +262,7 @@ Namespace GUI
             ' Update_Error and LengthError count as errors. Every other flag, including Insert,
             ' Update and Delete, does not.
             Select Case enmEditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.Update_Error, Device.Common.CEnumDefine.EEditFlag.LengthError
+                Case Device.Common.CEnumDefine.EEditFlag.OnError, Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return True
                 Case Else
                     Return False
@@ -277,7 +277,7 @@ Namespace GUI
             ' Insert, Update and Delete count as edits. The two error flags do not, so no single
             ' flag is both edited and in error.
             Select Case enmEditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.Insert, Device.Common.CEnumDefine.EEditFlag.Update, Device.Common.CEnumDefine.EEditFlag.Delete
+                Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return True
                 Case Else
                     Return False
@@ -290,7 +290,7 @@ Namespace GUI
         ''' <param name="objAbbrCollection">The device abbr information</param>
         ''' <remarks>Refactored : 2010/01/22</remarks>
         Private Sub CheckAbbrUpdate(ByVal objAbbrCollection As Device.Address.CAbbrCollection)
-            Dim intIndex As Integer = CiOpPh10PluginTypes.FunctionTreeNodeType.Addr_Abbr
+            Dim intIndex As Integer = CiOpPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType
             If CAbbr.IsError(objAbbrCollection) Then
                 Me.SetNodeText(NodeType.OnError, intIndex)
                 Me.myIsErrorNode(intIndex) = True
@@ -308,7 +308,7 @@ Namespace GUI
         ''' <param name="objGroupAbbrCollection">The device grooup abbr information</param>
         ''' <remarks>Refactored : 2010/02/17</remarks>
         Private Sub CheckGroupAbbrUpdate(ByVal objGroupAbbrCollection As Device.Address.CGroupAbbrCollection)
-            Dim intIndex As Integer = CiOpPh10PluginTypes.FunctionTreeNodeType.Addr_GroupAbbr
+            Dim intIndex As Integer = CiOpPh10PluginTypes.FunctionTreeNodeType.AddressGroupType
             If CGroupAbbr.IsError(objGroupAbbrCollection) Then
                 Me.SetNodeText(NodeType.OnError, intIndex)
                 Me.myIsErrorNode(intIndex) = True
@@ -326,7 +326,7 @@ Namespace GUI
         ''' <param name="objProgramKeyCollection">The device program key information</param>
         ''' <remarks>Refactored : 2010/03/01</remarks>
         Private Sub CheckProgramKeyUpdate(ByVal objProgramKeyCollection As Device.Address.CProgramKeyCollection)
-            Dim intIndex As Integer = CiOpPh10PluginTypes.FunctionTreeNodeType.Addr_ProgramKey
+            Dim intIndex As Integer = CiOpPh10PluginTypes.FunctionTreeNodeType.AddressProgramType
 
             If CProgramKey.IsError(objProgramKeyCollection) Then
                 Me.SetNodeText(NodeType.OnError, intIndex)
@@ -349,7 +349,7 @@ Namespace GUI
         Private Sub CheckSubjectUpdate(ByVal objSubjectSettingList As CSubjectSettingCollection _
                                             , ByVal objParmanentSetting As Device.AdminSetting.CDevicePermanentSetting _
                                             , ByVal objOriginalParmanentSetting As Device.AdminSetting.CDevicePermanentSetting)
-            Dim intIndex As Integer = CiOpPh10PluginTypes.FunctionTreeNodeType.Addr_Subject
+            Dim intIndex As Integer = CiOpPh10PluginTypes.FunctionTreeNodeType.AddressTitleType
             ' The error state comes from the subject list alone. The edit state compares the
             ' DeviceData permanent setting with the DeviceDataB02 one, which UpdateAddressTree
             ' passes as the second and third arguments.
@@ -373,7 +373,7 @@ Namespace GUI
         Private Sub CheckContentUpdate(ByVal objContentSettingList As CContentSettingCollection _
                                          , ByVal objParmanentSetting As Device.AdminSetting.CDevicePermanentSetting _
                                          , ByVal objOriginalParmanentSetting As Device.AdminSetting.CDevicePermanentSetting)
-            Dim intIndex As Integer = CiOpPh10PluginTypes.FunctionTreeNodeType.Addr_Content
+            Dim intIndex As Integer = CiOpPh10PluginTypes.FunctionTreeNodeType.AddressTextType
 
 
             ' Same split as the subject check: the list gives the error state, and the two
@@ -396,7 +396,7 @@ Namespace GUI
         ''' <param name="objSuffixSettingCollection">The device suffix setting list</param>
         ''' 2010/03/01
         Private Sub CheckPrefixSuffixUpdate(ByVal objPrefixSettingCollection As CPrefixSettingCollection, ByVal objSuffixSettingCollection As CSuffixSettingCollection)
-            Dim intIndex As Integer = CiOpPh10PluginTypes.FunctionTreeNodeType.Addr_Prefix_Suffix
+            Dim intIndex As Integer = CiOpPh10PluginTypes.FunctionTreeNodeType.AddressPrefixSuffixType
 
 
             ' The first match in this order wins: prefix error, prefix edit, suffix error, suffix

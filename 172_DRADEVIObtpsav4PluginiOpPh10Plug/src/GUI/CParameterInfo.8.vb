@@ -174,7 +174,7 @@ Namespace GUI
         Public Function IsTrackTypePassword(ByVal objDeviceInfo As DataObjectV40.CDevice) As Boolean
             ' Unlike the fax checks above, there is no Try here. A missing Authentication or
             ' AuthSetting object throws to the caller.
-            If objDeviceInfo.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
+            If objDeviceInfo.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
                 Return True
             Else
                 Return False
@@ -239,27 +239,27 @@ Namespace GUI
         ''' <param name="objAuthSetting"></param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function GetAuthModeDisplayExpression(ByVal objAuthSetting As CAuthSetting) As String
-            ' Unknown, and any mode not listed such as IDandPasswordAuthentication, yields an
+        Public Function GetAuthModeDisplayExpression(ByVal objAuthSetting As DataObjectV40.Device.UserAuth.CAuthSetting) As String
+            ' ErrorMode, and any mode not listed such as MiddleServer, yields an
             ' empty display name.
             Select Case objAuthSetting.SimpleAuthenticateMode
 
-                Case CAuthSetting.EAuthModeSimple.None
+                Case DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                     Return CResource.GetResource("AuthModeSimple_None", "", "")
 
-                Case CAuthSetting.EAuthModeSimple.TrackAccount
+                Case DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                     Return CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
 
-                Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
+                Case DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
 
-                Case CAuthSetting.EAuthModeSimple.UserAuth
+                Case DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     Return CResource.GetResource("AuthModeSimple_UserAuth", "", "")
 
-                Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
+                Case DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
 
-                Case CAuthSetting.EAuthModeSimple.Unknown
+                Case DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
                     Return ""
 
                 Case Else
@@ -278,12 +278,12 @@ Namespace GUI
         ''' <param name="objAuthSetting">認証設定データ</param>
         ''' <returns>有効な場合、true</returns>
         ''' <remarks></remarks>
-        Public Function DoAuthServerSetting(ByVal objAuthSetting As CAuthSetting) As Boolean
-            ' Only IDandPasswordAuthentication switches the default server setting off. Every
-            ' other mode, including Unknown and any added later, returns True.
+        Public Function DoAuthServerSetting(ByVal objAuthSetting As DataObjectV40.Device.UserAuth.CAuthSetting) As Boolean
+            ' Only MiddleServer switches the default server setting off. Every
+            ' other mode, including ErrorMode and any added later, returns True.
             Select Case objAuthSetting.SimpleAuthenticateMode
 
-                Case CAuthSetting.EAuthModeSimple.IDandPasswordAuthentication
+                Case DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
                     Return False
 
             End Select
@@ -297,23 +297,23 @@ Namespace GUI
         ''' <param name="objAuthSetting">認証設定データ</param>
         ''' <returns>有効な場合、true</returns>
         ''' <remarks></remarks>
-        Public Function DoUserSetting(ByVal objAuthSetting As CAuthSetting) As Boolean
+        Public Function DoUserSetting(ByVal objAuthSetting As DataObjectV40.Device.UserAuth.CAuthSetting) As Boolean
             ' Unknown and any unlisted mode, such as IDandPasswordAuthentication, reach the final
             ' False.
             Select Case objAuthSetting.SimpleAuthenticateMode
 
-                Case CAuthSetting.EAuthModeSimple.None, _
-                     CAuthSetting.EAuthModeSimple.TrackAccount, _
-                     CAuthSetting.EAuthModeSimple.TrackPasswordOnly
+                Case DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.None, _
+                     DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount, _
+                     DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
 
                     Return False
 
-                Case CAuthSetting.EAuthModeSimple.UserAuth, _
-                     CAuthSetting.EAuthModeSimple.UserAuthAndTrack
+                Case DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth, _
+                     DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
 
                     Return True
 
-                Case CAuthSetting.EAuthModeSimple.Unknown
+                Case DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
 
                     Return False
 
@@ -328,23 +328,23 @@ Namespace GUI
         ''' <param name="objAuthSetting">認証設定データ</param>
         ''' <returns>有効な場合、true</returns>
         ''' <remarks></remarks>
-        Public Function DoTrackSetting(ByVal objAuthSetting As CAuthSetting) As Boolean
+        Public Function DoTrackSetting(ByVal objAuthSetting As DataObjectV40.Device.UserAuth.CAuthSetting) As Boolean
             ' Track settings apply only to modes that include Track. Unknown and unlisted modes
             ' fall through to False.
             Select Case objAuthSetting.SimpleAuthenticateMode
 
-                Case CAuthSetting.EAuthModeSimple.None, _
-                     CAuthSetting.EAuthModeSimple.UserAuth
+                Case DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.None, _
+                     DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
 
                     Return False
 
-                Case CAuthSetting.EAuthModeSimple.TrackAccount, _
-                     CAuthSetting.EAuthModeSimple.TrackPasswordOnly, _
-                     CAuthSetting.EAuthModeSimple.UserAuthAndTrack
+                Case DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount, _
+                     DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly, _
+                     DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
 
                     Return True
 
-                Case CAuthSetting.EAuthModeSimple.Unknown
+                Case DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
 
                     Return False
 
@@ -359,28 +359,28 @@ Namespace GUI
         ''' <param name="objAuthSetting">認証設定データ</param>
         ''' <returns>有効な場合、true</returns>
         ''' <remarks></remarks>
-        Public Function DoAuthSetting(ByVal objAuthSetting As CAuthSetting) As Boolean
+        Public Function DoAuthSetting(ByVal objAuthSetting As DataObjectV40.Device.UserAuth.CAuthSetting) As Boolean
             ' This Case Else falls through to the final Return True. So modes not listed here
             ' count as enabled, while DoUserSetting and DoTrackSetting treat unlisted modes as
             ' disabled. A new enum value therefore needs a decision in all three functions.
             Select Case objAuthSetting.SimpleAuthenticateMode
 
-                Case CAuthSetting.EAuthModeSimple.None
+                Case DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
 
                     Return False
 
-                Case CAuthSetting.EAuthModeSimple.TrackAccount, _
-                     CAuthSetting.EAuthModeSimple.TrackPasswordOnly, _
-                     CAuthSetting.EAuthModeSimple.UserAuth, _
-                     CAuthSetting.EAuthModeSimple.UserAuthAndTrack
+                Case DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount, _
+                     DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly, _
+                     DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth, _
+                     DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
 
                     Return True
 
-                Case CAuthSetting.EAuthModeSimple.Unknown
+                Case DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
 
                     Return False
 
-                Case CAuthSetting.EAuthModeSimple.IDandPasswordAuthentication
+                Case DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
 
                     Return False
 
@@ -534,10 +534,9 @@ Namespace GUI
 
                     Case CParameterInfo.TreeItem_ProgramKeySetting
 
-                        With DirectCast(myAbstractMfpView(intFunctionItem), GUI.MdiChild.AddressSetting.MfpProgramKeySetting)
-                            .ReDispListView()
-                            .GetDataCount()
-                        End With
+                        ' MfpProgramKeySetting: out of the build
+                        CallByName(myAbstractMfpView(intFunctionItem), "ReDispListView", CallType.Method)
+                        CallByName(myAbstractMfpView(intFunctionItem), "GetDataCount", CallType.Method)
 
                     Case 6
 
@@ -635,21 +634,21 @@ Namespace GUI
         ''' <remarks></remarks>
         Public Sub UpDateIpfilteringTree(ByVal objDeviceAdminSetting As CDeviceAdminSetting)
 
-            Dim objAdmisson As GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpAdmissionSetting
-            ' CType of an empty slot yields Nothing, and the next call then throws. Both IP
+            Dim objAdmisson As Object ' MfpAdmissionSetting: out of the build
+            ' An empty slot yields Nothing, and the next call then throws. Both IP
             ' filtering screens must already exist in myAbstractMfpView before this is called.
-            objAdmisson = CType(myAbstractMfpView(TreeItem_IpFilterAdmission), GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpAdmissionSetting)
-            objAdmisson.ResetObjectToGUI(objDeviceAdminSetting)
-            objAdmisson.ReviewSubItem()
+            objAdmisson = myAbstractMfpView(TreeItem_IpFilterAdmission)
+            CallByName(objAdmisson, "ResetObjectToGUI", CallType.Method, objDeviceAdminSetting)
+            CallByName(objAdmisson, "ReviewSubItem", CallType.Method)
 
             objAdmisson = Nothing
 
-            Dim objRejection As GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpRejectionSetting
+            Dim objRejection As Object ' MfpRejectionSetting: out of the build
             ' Same precondition as the admission screen. If the rejection slot is empty, the
             ' admission screen has already been reloaded before the exception.
-            objRejection = CType(myAbstractMfpView(TreeItem_IpFilterRejection), GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpRejectionSetting)
-            objRejection.ResetObjectToGUI(objDeviceAdminSetting)
-            objRejection.ReviewSubItem()
+            objRejection = myAbstractMfpView(TreeItem_IpFilterRejection)
+            CallByName(objRejection, "ResetObjectToGUI", CallType.Method, objDeviceAdminSetting)
+            CallByName(objRejection, "ReviewSubItem", CallType.Method)
 
             objRejection = Nothing
 
@@ -679,7 +678,7 @@ Namespace GUI
 
                         ' For LDAP there is no domain field, so the server address is returned in
                         ' its place.
-                        Case CEnumDefine.AuthServerType.LdapServer
+                        Case CEnumDefine.AuthServerType.Ldap
                             Return .LdapServerInfo.ServerAddress
 
                         Case CEnumDefine.AuthServerType.Nds
@@ -688,9 +687,9 @@ Namespace GUI
                         Case CEnumDefine.AuthServerType.Ntlm
                             Return .NtlmInfo.NtlmDomain
 
-                        ' NTLM and NTLM/Kerberos share NtlmInfo, so both return the same domain
+                        ' NTLM and NTLMv2 share NtlmInfo, so both return the same domain
                         ' field.
-                        Case CEnumDefine.AuthServerType.NtlmKerberos
+                        Case CEnumDefine.AuthServerType.Ntlmv2
                             Return .NtlmInfo.NtlmDomain
 
                         Case Else
@@ -743,13 +742,13 @@ Namespace GUI
                             ' myServerType is read by fixed position 0-4 in enum order, so it must
                             ' hold at least five entries in that order.
                             Return myServerType(0)
-                        Case CEnumDefine.AuthServerType.LdapServer
+                        Case CEnumDefine.AuthServerType.Ldap
                             Return myServerType(1)
                         Case CEnumDefine.AuthServerType.Nds
                             Return myServerType(2)
                         Case CEnumDefine.AuthServerType.Ntlm
                             Return myServerType(3)
-                        Case CEnumDefine.AuthServerType.NtlmKerberos
+                        Case CEnumDefine.AuthServerType.Ntlmv2
                             Return myServerType(4)
                         Case Else
                             Return ""

@@ -163,7 +163,7 @@ Public Class CLocalFileConctol
                 ' "D3" pads to at least three digits: 1 gives "001", 42 gives "042", and 2000
                 ' stays "2000".
                 abbr.AbbrNo = index.ToString("D3")
-                abbr.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Clear
+                abbr.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                 ' Clear marks an empty slot. This is the same state WriteToLocalFile gives a
                 ' deleted entry.
@@ -174,7 +174,7 @@ Public Class CLocalFileConctol
             For index As Integer = 1 To 100
                 Dim groupabbr As New Device.Address.CGroupAbbr()
                 groupabbr.GroupAbbrNo = index.ToString("D3")
-                groupabbr.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Clear
+                groupabbr.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                 .GroupAbbrCollection.Add(groupabbr.Copy)
             Next
@@ -183,7 +183,7 @@ Public Class CLocalFileConctol
             For index As Integer = 1 To 400
                 Dim programKey As New Device.Address.CProgramKey()
                 programKey.KeyNo = index.ToString("D3")
-                programKey.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Clear
+                programKey.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                 .ProgramKeyCollection.Add(programKey.Copy)
             Next
@@ -898,8 +898,8 @@ Public Class CLocalFileConctol
 
             Select Case abbr.EditFlag
 
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Read, _
-                DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
                     If abbr.SendConfiguration.AddressInfo.SendMode = "Box" Then
                         ' Nothing is tested before Equals because calling Equals on a Nothing ID
                         ' would throw. Both branches do the same work: an entry that sends to a
@@ -938,8 +938,8 @@ Public Class CLocalFileConctol
 
             Select Case progKey.EditFlag
 
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Read, _
-                DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
                     If progKey.SendConfiguration.AddressInfo.SendMode = "Box" Then
                         If progKey.SendConfiguration.AddressInfo.BoxMode.BoxID Is Nothing Then
                             boxInfo = New DataObjectV40.Device.Box.CBoxInfo
@@ -971,21 +971,21 @@ Public Class CLocalFileConctol
 
             Select Case abbr.EditFlag
 
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Read, _
-                DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
                     ' Read and Add entries become Modify and get the SMB address conversion.
                     ' Entries with any other flag are not converted.
-                    abbr.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
+                    abbr.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                     Utility.CAddressSetting.UpdateSmbData(abbr.SendConfiguration.AddressInfo)
 
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                     ' A deleted address is replaced by a blank entry with the same AbbrNo and a
                     ' Clear flag instead of being removed. This keeps the collection at one slot
                     ' per number, 2000 in a new file.
                     AddAbbr = New DataObjectV40.Device.Address.CAbbr()
 
                     AddAbbr.AbbrNo = abbr.AbbrNo
-                    AddAbbr.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Clear
+                    AddAbbr.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                     abbr = AddAbbr
             End Select
@@ -999,17 +999,17 @@ Public Class CLocalFileConctol
 
             Select Case groupAbbr.EditFlag
 
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Read, _
-                DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
-                    groupAbbr.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                    groupAbbr.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                     ' Group entries keep their slots the same way: the group number survives and
                     ' everything else is reset.
                     AddGroupAbbr = New DataObjectV40.Device.Address.CGroupAbbr()
 
                     AddGroupAbbr.GroupAbbrNo = groupAbbr.GroupAbbrNo
-                    AddGroupAbbr.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Clear
+                    AddGroupAbbr.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                     groupAbbr = AddGroupAbbr
             End Select
@@ -1022,18 +1022,18 @@ Public Class CLocalFileConctol
 
             Select Case progKey.EditFlag
 
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Read, _
-                DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
-                    progKey.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                    progKey.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                     Utility.CAddressSetting.UpdateSmbData(progKey.SendConfiguration.AddressInfo)
 
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                     ' Program keys keep their KeyNo slot the same way. The SMB conversion runs
                     ' only for keys that stay in use.
                     AddProgKey = New DataObjectV40.Device.Address.CProgramKey()
 
                     AddProgKey.KeyNo = progKey.KeyNo
-                    AddProgKey.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Clear
+                    AddProgKey.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                     progKey = AddProgKey
             End Select
@@ -1047,16 +1047,16 @@ Public Class CLocalFileConctol
 
                 Select Case .SubjectSettingList(i).EditFlag
 
-                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Read, _
-                    DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
-                        .SubjectSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
+                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                    DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                        .SubjectSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                         ' Subject slots are also marked as not in use before their data is
                         ' cleared. The content, prefix and suffix lists only clear their data.
                         .SubjectSettingList(i).Entry = False.ToString
                         .SubjectSettingList(i).ClearData()
-                        .SubjectSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Clear
+                        .SubjectSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
             Next
 
@@ -1064,13 +1064,13 @@ Public Class CLocalFileConctol
 
                 Select Case .ContentSettingList(i).EditFlag
 
-                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Read, _
-                    DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
-                        .ContentSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
+                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                    DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                        .ContentSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                         .ContentSettingList(i).ClearData()
-                        .ContentSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Clear
+                        .ContentSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                 End Select
             Next
@@ -1079,13 +1079,13 @@ Public Class CLocalFileConctol
 
                 Select Case .PrefixSettingList(i).EditFlag
 
-                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Read, _
-                    DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
-                        .PrefixSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
+                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                    DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                        .PrefixSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                         .PrefixSettingList(i).ClearData()
-                        .PrefixSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Clear
+                        .PrefixSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
             Next
 
@@ -1093,13 +1093,13 @@ Public Class CLocalFileConctol
 
                 Select Case .SuffixSettingList(i).EditFlag
 
-                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Read, _
-                    DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
-                        .SuffixSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
+                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                    DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                        .SuffixSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                         .SuffixSettingList(i).ClearData()
-                        .SuffixSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Clear
+                        .SuffixSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
             Next
 
@@ -1108,7 +1108,7 @@ Public Class CLocalFileConctol
         '認証設定項目認証情報項目認証モード
         Utility.CAuthSetting.UpdateSmbData(_Device.DeviceData.Authentication.AuthSetting)
         ' The auth setting is always marked Modify, whatever flag it had before.
-        _Device.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
+        _Device.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
 
         ' Deleted users are removed rather than blanked. The loop walks backwards so that RemoveAt
         ' does not shift entries it has not yet visited.
@@ -1118,7 +1118,7 @@ Public Class CLocalFileConctol
 
             Select Case authUser.EditFlag
 
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                     _Device.DeviceData.Authentication.UserCollection.RemoveAt(i)
 
             End Select
@@ -1142,7 +1142,7 @@ Public Class CLocalFileConctol
                     authUserc = _Device.DeviceData.Authentication.UserCollection.Item(i)
                     Select Case authUserc.EditFlag
 
-                        Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
                             boxInfo = New DataObjectV40.Device.Box.CBoxInfo
                             boxInfo.ComInf.BoxName = authUserc.AuthUserSetting.AuthNo
                             boxInfo.BoxID = getEmptyBoxId(_Device.DeviceData.DeviceBox.UserBoxList)
@@ -1163,10 +1163,10 @@ Public Class CLocalFileConctol
 
             Select Case authUserc.EditFlag
 
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Read, _
-                      DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add, _
-                      DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
-                    authUserc.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                      DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                      DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                    authUserc.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
 
             _Device.DeviceData.Authentication.UserCollection.Item(i) = authUserc
@@ -1178,7 +1178,7 @@ Public Class CLocalFileConctol
             authTrack = _Device.DeviceData.Authentication.TrackCollection.Item(i)
 
             Select Case authTrack.EditFlag
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                     ' Tracks follow the same rule as users: deleted ones are removed, walking
                     ' backwards so that RemoveAt skips nothing.
                     _Device.DeviceData.Authentication.TrackCollection.RemoveAt(i)
@@ -1193,10 +1193,10 @@ Public Class CLocalFileConctol
 
             Select Case authTrack.EditFlag
 
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Read, _
-                      DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add, _
-                      DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
-                    authTrack.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                      DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                      DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                    authTrack.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
 
             _Device.DeviceData.Authentication.TrackCollection.Item(i) = authTrack
@@ -1216,15 +1216,15 @@ Public Class CLocalFileConctol
 
             Select Case serverInfo.EditFlag
 
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Read, _
-                DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add, _
-                DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                    serverInfo.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
+                    serverInfo.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                     ' Every server slot that is kept is marked as holding an entry.
                     serverInfo.IsEntryInfo = True
 
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                     ' A deleted server is reset to a blank entry that keeps its Index and is
                     ' marked as holding no entry. This way the list keeps its fixed slots, 20 in a
@@ -1234,7 +1234,7 @@ Public Class CLocalFileConctol
                     AddServerInfo.Index = serverInfo.Index
 
                     AddServerInfo.IsEntryInfo = False
-                    AddServerInfo.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Clear
+                    AddServerInfo.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                     serverInfo = AddServerInfo
             End Select

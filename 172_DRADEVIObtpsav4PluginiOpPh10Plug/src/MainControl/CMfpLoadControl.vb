@@ -75,7 +75,7 @@ Partial Public Class CMfpLoadControl
         If lcLoadConfig IsNot Nothing Then
             If lcLoadConfig.DoLoad = True Then
                 If m_DeviceManagementInfo.SuperRestoreInfo.Enable = True Then
-                    Dim objSuperRestoreControl As New GUI.Main.SuperRestore.CSuperRestoreControl(
+                    Dim objSuperRestoreControl As New MainControl.SuperRestore.CSuperRestoreControl(
                     m_DeviceManagementInfo,
                     m_iOpPh10Plugin.LogFolderPath,
                     m_iOpPh10Plugin.DataFolderPath,
@@ -182,6 +182,20 @@ Partial Public Class CMfpLoadControl
 #End Region
 
 #Region "Load実行"
+    ''' <summary>
+    ''' Reads from the local file when the device is managed from one, else from the device.
+    ''' </summary>
+    Private Function executeLoad() As Boolean
+        If m_DeviceManagementInfo.IsLocalFileManagement Then
+            loadLocalMfpInfoV4()
+            AddHandler OnNextLocal, AddressOf m_Parent.OnNextProgress
+            RaiseEvent OnNextLocal(100)
+        Else
+            loadMfpInfo()
+        End If
+        Return m_LoadResult
+    End Function
+
     ''' <summary>Load実行</summary>
     Private Sub loadMfpInfo()
         Dim cLoadController As CLoadController = Nothing
@@ -227,7 +241,7 @@ Partial Public Class CMfpLoadControl
                 If Not m_Reload Then
                     Select Case m_LastError
                         ' These two codes show no message, and every other code does.
-                        Case CSdkSequence.ESDKLIBERROR.ERR_NONE,
+                        Case CSdkSequence.ESDKLIBERROR.NO_ERROR,
                             CType(66, CSdkSequence.ESDKLIBERROR)
                             'ユーザーキャンセルの場合
 
@@ -263,7 +277,7 @@ Partial Public Class CMfpLoadControl
         m_Device = CLocalFileConctol.LoadLocalFile(m_DataFolderPath, m_DeviceManagementInfo, m_iOpPh10Plugin.CryptoKey)
         If m_Device IsNot Nothing Then
             m_LoadResult = True
-            m_LastError = CSdkSequence.ESDKLIBERROR.ERR_NONE
+            m_LastError = CSdkSequence.ESDKLIBERROR.NO_ERROR
         End If
     End Sub
 
@@ -285,7 +299,7 @@ Partial Public Class CMfpLoadControl
             ' Conversion runs only on a device that loaded, and before success is flagged.
             ChgDecimalpoint(m_Device)
             m_LoadResult = True
-            m_LastError = CSdkSequence.ESDKLIBERROR.ERR_NONE
+            m_LastError = CSdkSequence.ESDKLIBERROR.NO_ERROR
         Else
             m_LoadResult = False
         End If
@@ -367,7 +381,7 @@ Partial Public Class CMfpLoadControl
     ''' A Nothing section or any other exception returns False. Fields before it stay converted and
     ''' the rest are left untouched.
     ''' </summary>
-    Private Function ChgDecimalpoint(ByRef source As CProgramKey) As Boolean
+    Private Function ChgDecimalpoint(ByRef source As DataObjectV40.Device.Address.CProgramKey) As Boolean
         Try
             With source.ScanConfiguration
                 With .OriginalSize

@@ -104,6 +104,20 @@ Partial Public Class CMfpWriteControl
 #End Region
 
 #Region "Write実行"
+    ''' <summary>
+    ''' Writes to the local file when the device is managed from one, else to the device.
+    ''' </summary>
+    Private Function executeWrite() As Boolean
+        If m_DeviceManagementInfo.IsLocalFileManagement Then
+            writeMfpToFile()
+            AddHandler OnNextLocal, AddressOf m_Parent.OnNextProgress
+            RaiseEvent OnNextLocal(100)
+        Else
+            writeMfpInfo()
+        End If
+        Return m_LoadResult
+    End Function
+
     Private Sub writeMfpToFile()
         ' The file is read back even when the write failed. m_Device then holds whatever
         ' LoadLocalFile returns, which may be Nothing.
@@ -149,20 +163,20 @@ Partial Public Class CMfpWriteControl
         ' loaded.
         For i As Int32 = 0 To targetData.Address.AbbrCollection.Count - 1
             iEdit = targetData.Address.AbbrCollection.Item(i).EditFlag
-            If iEdit = DeviceEnumDefine.EEditFlag.Create OrElse iEdit = DeviceEnumDefine.EEditFlag.Changed Then
+            If iEdit = DeviceEnumDefine.EEditFlag.Appended OrElse iEdit = DeviceEnumDefine.EEditFlag.Modified Then
                 CAddressSetting.UpdateSmbData(targetData.Address.AbbrCollection.Item(i).SendConfiguration.AddressInfo)
             End If
         Next
 
         For i As Int32 = 0 To targetData.Address.ProgramKeyCollection.Count - 1
             iEdit = targetData.Address.ProgramKeyCollection.Item(i).EditFlag
-            If iEdit = DeviceEnumDefine.EEditFlag.Create OrElse iEdit = DeviceEnumDefine.EEditFlag.Changed Then
+            If iEdit = DeviceEnumDefine.EEditFlag.Appended OrElse iEdit = DeviceEnumDefine.EEditFlag.Modified Then
                 CAddressSetting.UpdateSmbData(targetData.Address.ProgramKeyCollection.Item(i).SendConfiguration.AddressInfo)
             End If
         Next
 
         ' The auth setting is updated only when flagged Changed, not Create.
-        If targetData.Authentication.AuthSetting.EditFlag = DeviceEnumDefine.EEditFlag.Changed Then
+        If targetData.Authentication.AuthSetting.EditFlag = DeviceEnumDefine.EEditFlag.Modified Then
             CAuthSetting.UpdateSmbData(targetData.Authentication.AuthSetting)
         End If
 

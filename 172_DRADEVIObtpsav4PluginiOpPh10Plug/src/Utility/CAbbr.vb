@@ -103,7 +103,7 @@ Namespace Utility
 
                             ' UserLibからインポート場合、Errorの場合、CSVファイルから取得した値はそのまま
                             ' リストに表示されるように　データをError状態にする。
-                            .EditFlag = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Error
+                            .EditFlag = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
                         End If
                     End If
                 End With
@@ -173,9 +173,9 @@ Namespace Utility
 			' 60 entries and 40 empty.
 			For Each objAbbr As DataObjectV40.Device.Address.CAbbr In objAbbrCollection
 				Select Case objAbbr.EditFlag
-					Case Common.CEnumDefine.EEditFlag.NoEdit, _
-						Common.CEnumDefine.EEditFlag.Edit, _
-						Common.CEnumDefine.EEditFlag.Decide
+					Case Common.CEnumDefine.EEditFlag.Registered, _
+						Common.CEnumDefine.EEditFlag.Modified, _
+						Common.CEnumDefine.EEditFlag.Appended
 						intEntryCount += 1
 
 				End Select
@@ -244,11 +244,11 @@ Namespace Utility
 
 			For intLoop As Integer = 0 To objFromData.Count - 1
 				For intRow As Integer = intRemainingAbbrItemNumber To objToData.Count - 1
-					If objToData(intRow).EditFlag = Common.CEnumDefine.EEditFlag.NoEntry Then
+					If objToData(intRow).EditFlag = Common.CEnumDefine.EEditFlag.NotRegistered Then
 
 						' Flag and number are set on the source before conversion, so the
 						' converted entry takes the target row's AbbrNo.
-						objFromData.Item(intLoop).EditFlag = v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Edit
+						objFromData.Item(intLoop).EditFlag = v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
 						objFromData.Item(intLoop).AbbrNo = objToData.Item(intRow).AbbrNo
 
 						' コンバート
@@ -257,7 +257,7 @@ Namespace Utility
                         ' Now is passed as the device date, so S/MIME certificates are checked
                         ' against the local clock.
                         If Not Validator(objToData(intRow), strErrorResource, Boolean.TrueString, Now.ToString) Then
-                            objToData.Item(intRow).EditFlag = Common.CEnumDefine.EEditFlag.Error
+                            objToData.Item(intRow).EditFlag = Common.CEnumDefine.EEditFlag.OnError
 						End If
 
 						' The next source entry starts searching after this row.
@@ -369,9 +369,9 @@ Namespace Utility
                                 objPasteableAbbr = objClipAbbr.Copy()
                             End If
 
-                        ' IP entries are never pasted. Any send mode not listed here is dropped
+                        ' WebDav entries are never pasted. Any send mode not listed here is dropped
                         ' too.
-                        Case DataObjectV40.Device.Common.CEnumDefine.SendModeType.IP
+                        Case DataObjectV40.Device.Common.CEnumDefine.SendModeType.WebDav
                             ' do nothing
 
                         Case DataObjectV40.Device.Common.CEnumDefine.SendModeType.SipFax
@@ -410,9 +410,9 @@ Namespace Utility
                 End With
             Next
 
-            ' In any market area other than None, Japanese search keys of the pasted entries are
+            ' In any market area other than Japan, Japanese search keys of the pasted entries are
             ' turned into "Other".
-            If Not objMyDeviceInfo.WhatIsMyMarketArea = DataObjectV40.Device.Common.CEnumDefine.MarketAreaType.None Then
+            If Not objMyDeviceInfo.WhatIsMyMarketArea = DataObjectV40.Device.Common.CEnumDefine.MarketAreaType.Japan Then
                 ConvertItemData(objPasteEnableCollection)
             End If
 
@@ -438,7 +438,7 @@ Namespace Utility
 
             ' An entry being cleared or an unchanged send group needs no unlinking, and no prompt
             ' is shown.
-            If objEditAbbr.EditFlag = Common.CEnumDefine.EEditFlag.NoEntry Then
+            If objEditAbbr.EditFlag = Common.CEnumDefine.EEditFlag.NotRegistered Then
                 Return System.Windows.Forms.DialogResult.OK
             End If
 
@@ -461,7 +461,7 @@ Namespace Utility
                     If .IsEntry Or .IsError Then
 
                         'Change CommGroup
-                        If objEditSendGroup = Common.CEnumDefine.SendGroupType.Box Then
+                        If objEditSendGroup = Common.CEnumDefine.SendGroupType.DoNotCare Then
 
                         ElseIf .WhatIsMySendGroup <> objEditSendGroup Then
 
@@ -485,8 +485,8 @@ Namespace Utility
                                 .AbbrNoList.RemoveAt(intGroupAbbrNo)
                                 ' A group that was Decide becomes NoEdit once its member list
                                 ' changes.
-                                If .EditFlag = Common.CEnumDefine.EEditFlag.Decide Then
-                                    .EditFlag = Common.CEnumDefine.EEditFlag.NoEdit
+                                If .EditFlag = Common.CEnumDefine.EEditFlag.Appended Then
+                                    .EditFlag = Common.CEnumDefine.EEditFlag.Registered
                                 End If
                                 'decrease itemNumbers
                                 intAbbrNoItems -= 1
@@ -510,7 +510,7 @@ Namespace Utility
                     If .IsEntry Or .IsError Then        ' View entry and error status
 
                         ' when exist ProgramKey that contains deleted DialAbbr,then Delete the ProgramKey
-                        If objEditSendGroup <> Common.CEnumDefine.SendGroupType.Box AndAlso .WhatIsMySendGroup() <> objEditSendGroup AndAlso _
+                        If objEditSendGroup <> Common.CEnumDefine.SendGroupType.DoNotCare AndAlso .WhatIsMySendGroup() <> objEditSendGroup AndAlso _
                             .WhatIsMySendMode = Common.CEnumDefine.SendModeType.Abbr AndAlso CType(.SendConfiguration.AddressInfo.AbbrNo, Integer) = CType(objEditAbbr.AbbrNo, Integer) Then
 
                             CProgramKey.DeleteProgramKey(objProgramKey)
@@ -529,7 +529,7 @@ Namespace Utility
 
         ''' <summary>
         ''' Ftp and Smb share a group, and Fax has its own. Email, Ifax, Abbr, GroupAbbr,
-        ''' UniversalSend, None and "" all count as Box. SipFax, IPAddressFax and any unlisted mode
+        ''' UniversalSend, None and "" all count as DoNotCare. SipFax, IPAddressFax and any unlisted mode
         ''' return the enum's default (zero) value.
         ''' </summary>
         Private Shared Function GetSendGroupType(ByVal strSendMode As String) As Common.CEnumDefine.SendGroupType
@@ -537,35 +537,35 @@ Namespace Utility
             Select Case strSendMode
 
                 Case "Email"
-                    Return Common.CEnumDefine.SendGroupType.Box
+                    Return Common.CEnumDefine.SendGroupType.DoNotCare
 
                 Case "Ftp", "Smb"
-                    Return Common.CEnumDefine.SendGroupType.Ftp
+                    Return Common.CEnumDefine.SendGroupType.Scan
 
                 Case "Fax"
                     Return Common.CEnumDefine.SendGroupType.Fax
 
                 Case "Box"
-                    Return Common.CEnumDefine.SendGroupType.Box
+                    Return Common.CEnumDefine.SendGroupType.DoNotCare
 
                 Case "Ifax"
-                    Return Common.CEnumDefine.SendGroupType.Box
+                    Return Common.CEnumDefine.SendGroupType.DoNotCare
 
                 Case "Abbr"
-                    Return Common.CEnumDefine.SendGroupType.Box
+                    Return Common.CEnumDefine.SendGroupType.DoNotCare
 
                 Case "GroupAbbr"
-                    Return Common.CEnumDefine.SendGroupType.Box
+                    Return Common.CEnumDefine.SendGroupType.DoNotCare
 
                 Case "UniversalSend"
-                    Return Common.CEnumDefine.SendGroupType.Box
+                    Return Common.CEnumDefine.SendGroupType.DoNotCare
 
                 Case "None"
-                    Return Common.CEnumDefine.SendGroupType.Box
+                    Return Common.CEnumDefine.SendGroupType.DoNotCare
 
                 Case ""
 
-                    Return Common.CEnumDefine.SendGroupType.Box
+                    Return Common.CEnumDefine.SendGroupType.DoNotCare
 
                 Case "SipFax"
 
@@ -631,9 +631,9 @@ Namespace Utility
 
 			For intLoop As Integer = 0 To objFromData.Count - 1
 				For intRow As Integer = intRemainingAbbrItemNumber To objToData.Count - 1
-					If objToData(intRow).EditFlag = Common.CEnumDefine.EEditFlag.NoEntry Then
+					If objToData(intRow).EditFlag = Common.CEnumDefine.EEditFlag.NotRegistered Then
 
-						objFromData.Item(intLoop).EditFlag = Common.CEnumDefine.EEditFlag.Edit
+						objFromData.Item(intLoop).EditFlag = Common.CEnumDefine.EEditFlag.Modified
 						objFromData.Item(intLoop).AbbrNo = objToData.Item(intRow).AbbrNo
 
 						objToData(intRow) = objFromData(intLoop)
@@ -653,7 +653,7 @@ Namespace Utility
 						' Validation runs after the S/MIME fix-up, so the certificate check sees
 						' the corrected data.
 						If Not Validator(objToData(intRow), strErrorResource, Boolean.TrueString, Now.ToString) Then
-							objToData.Item(intRow).EditFlag = Common.CEnumDefine.EEditFlag.Error
+							objToData.Item(intRow).EditFlag = Common.CEnumDefine.EEditFlag.OnError
 						End If
 
                         intRemainingAbbrItemNumber = intRow + 1

@@ -24,7 +24,7 @@ Public Class CAddressSetting
     ''' </summary>
     Private Shared Sub AllClearAbbr(ByVal objAbbrCollection As CAbbrCollection, ByVal objAbbrOriginalCollection As CAbbrCollection)
         Dim i As Integer = 0
-        Dim objAbbr As CAbbr
+        Dim objAbbr As DataObjectV40.Device.Address.CAbbr
         For Each objAbbr In objAbbrCollection
             ' Items that are neither error nor entry are left unchanged.
             With objAbbr
@@ -36,19 +36,19 @@ Public Class CAddressSetting
                     ' as many items, in the same order. An error item goes to TempUnregist if the
                     ' original item was an entry, otherwise to None.
                     If objAbbrOriginalCollection(i).IsEntry() Then
-                        .EditFlag = EEditFlag.TempUnregist
+                        .EditFlag = EEditFlag.Deleted
                     Else
-                        .EditFlag = EEditFlag.None
+                        .EditFlag = EEditFlag.NotRegistered
                     End If
                 ElseIf .IsEntry Then
                     .SetDefault(False)
                     Select Case .EditFlag
                         ' A Regist flag goes back to None. Every other flag on an entry item,
                         ' including None, becomes TempUnregist.
-                        Case EEditFlag.Regist
-                            .EditFlag = EEditFlag.None
+                        Case EEditFlag.Appended
+                            .EditFlag = EEditFlag.NotRegistered
                         Case Else
-                            .EditFlag = EEditFlag.TempUnregist
+                            .EditFlag = EEditFlag.Deleted
                     End Select
                 End If
             End With
@@ -63,24 +63,24 @@ Public Class CAddressSetting
     ''' </summary>
     Private Shared Sub AllClearGroupAbbr(ByVal objGroupAbbrCollection As CGroupAbbrCollection, ByVal objGroupAbbrOriginalCollection As CGroupAbbrCollection)
         Dim i As Integer = 0
-        Dim objGroupAbbr As CGroupAbbr
+        Dim objGroupAbbr As DataObjectV40.Device.Address.CGroupAbbr
         For Each objGroupAbbr In objGroupAbbrCollection
             With objGroupAbbr
                 If .IsError Then
                     .SetDefault(False)
                     ' Uses the same positional pairing and flag rules as AllClearAbbr.
                     If objGroupAbbrOriginalCollection(i).IsEntry() Then
-                        .EditFlag = EEditFlag.TempUnregist
+                        .EditFlag = EEditFlag.Deleted
                     Else
-                        .EditFlag = EEditFlag.None
+                        .EditFlag = EEditFlag.NotRegistered
                     End If
                 ElseIf .IsEntry Then
                     .SetDefault(False)
                     Select Case .EditFlag
-                        Case EEditFlag.Regist
-                            .EditFlag = EEditFlag.None
+                        Case EEditFlag.Appended
+                            .EditFlag = EEditFlag.NotRegistered
                         Case Else
-                            .EditFlag = EEditFlag.TempUnregist
+                            .EditFlag = EEditFlag.Deleted
                     End Select
                 End If
             End With
@@ -93,24 +93,24 @@ Public Class CAddressSetting
     ''' </summary>
     Private Shared Sub AllClearProgramKey(ByVal objProgramKeyCollection As CProgramKeyCollection, ByVal objProgramKeyOriginalCollection As CProgramKeyCollection)
         Dim i As Integer = 0
-        Dim objProgramKey As CProgramKey
+        Dim objProgramKey As DataObjectV40.Device.Address.CProgramKey
         For Each objProgramKey In objProgramKeyCollection
             With objProgramKey
                 If .IsError Then
                     .SetDefault(False)
                     ' Uses the same positional pairing and flag rules as AllClearAbbr.
                     If objProgramKeyOriginalCollection(i).IsEntry() Then
-                        .EditFlag = EEditFlag.TempUnregist
+                        .EditFlag = EEditFlag.Deleted
                     Else
-                        .EditFlag = EEditFlag.None
+                        .EditFlag = EEditFlag.NotRegistered
                     End If
                 ElseIf .IsEntry Then
                     .SetDefault(False)
                     Select Case .EditFlag
-                        Case EEditFlag.Regist
-                            .EditFlag = EEditFlag.None
+                        Case EEditFlag.Appended
+                            .EditFlag = EEditFlag.NotRegistered
                         Case Else
-                            .EditFlag = EEditFlag.TempUnregist
+                            .EditFlag = EEditFlag.Deleted
                     End Select
                 End If
             End With

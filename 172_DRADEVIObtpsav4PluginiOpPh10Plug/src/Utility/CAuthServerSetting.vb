@@ -156,7 +156,7 @@ Public Class CAuthServerSetting
         End If
         If IsDuplicate(objAuthenticationServerInfo, intListIndex, objAuthenticationServerInfoList) Then
             ' This replaces any flags the entry already had.
-            objAuthenticationServerInfo.EditFlag = EEditFlag.Add Or EEditFlag.Error
+            objAuthenticationServerInfo.EditFlag = EEditFlag.Appended Or EEditFlag.OnError
             strErrorResource = "ValidateError_ServerNameDuplicated"
             ' Marks ServerName as the failing field for the duplicate error.
             Define.Validater.ErrorItem_AUTH_SETTING_AUTHENTICATION_SERVER_INFO = Define.Constant.Fixed.AUTH_SETTING_AUTHENTICATION_SERVER_INFO.ServerName
@@ -186,7 +186,7 @@ Public Class CAuthServerSetting
             For intIndex = 0 To .Count - 1
                 If .Item(intIndex).IsEntry() Then
                     If Not Validator(.Item(intIndex), intIndex, objAuthenticationServerInfoList, strErrorResource) Then
-                        .Item(intIndex).EditFlag = EEditFlag.Modify Or EEditFlag.Error
+                        .Item(intIndex).EditFlag = EEditFlag.Modified Or EEditFlag.OnError
                     End If
                 End If
             Next

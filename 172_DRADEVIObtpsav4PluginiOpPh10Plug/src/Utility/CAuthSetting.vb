@@ -54,9 +54,9 @@ Public Class CAuthSetting
     ''' <remarks></remarks>
     Public Shared Function IsUserAuthAndTrack(ByVal objAuthSetting As DataObjectV40.Device.UserAuth.CAuthSetting) As Boolean
         With objAuthSetting
-            ' Only AuthUser_and_AccountTrack returns True; every other simple mode returns False.
+            ' Only UserAuthAndTrack returns True; every other simple mode returns False.
             Select Case .SimpleAuthenticateMode
-                Case DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.AuthUser_and_AccountTrack
+                Case DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
             End Select
             Return False
@@ -92,7 +92,7 @@ Public Class CAuthSetting
         If Not SecurityValidator(objAuthSetting, objSecurity, strSecurityErrorResourceList, objSecurityErrorItemList) Then
             ' Only a security failure sets the flag here; a field failure leaves EditFlag as it
             ' was.
-            objAuthSetting.EditFlag = EEditFlag.Modify Or EEditFlag.Error
+            objAuthSetting.EditFlag = EEditFlag.Modified Or EEditFlag.OnError
             Return False
         End If
 

@@ -69,7 +69,7 @@ Public Class CCommon
         ' built object. It shows a message box on a mismatch. Each collection must hold that
         ' index.
         Dim Index As Integer
-        Dim objAbbr As New CAbbr
+        Dim objAbbr As New DataObjectV40.Device.Address.CAbbr
         With objDeviceData
             With .Address.AbbrCollection
                 Index = 1999
@@ -87,7 +87,7 @@ Public Class CCommon
                 End If
 
             End With
-            Dim objGroupAbbr As New CGroupAbbr
+            Dim objGroupAbbr As New DataObjectV40.Device.Address.CGroupAbbr
             With .Address.GroupAbbrCollection
                 Index = 99
                 objGroupAbbr.GroupAbbrNo = .Item(Index).GroupAbbrNo

@@ -40,7 +40,7 @@ Namespace Utility
                 ' Only none, add and edit count as entries. Any other flag, such as delete or
                 ' noentry, counts as empty.
                 Select Case objTempGroupAbbr.EditFlag
-                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.none, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.add, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.edit
+                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                         intEntryCount += 1
                 End Select
             Next
@@ -90,7 +90,7 @@ Namespace Utility
                             ' A group that still has members is kept and set back to none,
                             ' whatever its flag was before.
                             If .AbbrNoList.Count > 0 Then
-                                .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.none
+                                .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
                             Else
                                 ' The flag is read before SetDefault, so the choice below uses the
                                 ' state the entry had before it was cleared.
@@ -100,12 +100,12 @@ Namespace Utility
                                 ' An entry that was only added in this session becomes noentry.
                                 ' Any other entry becomes delete.
                                 Select Case eOldEditFlag
-                                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.add
+                                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
                                         ' add・・・未エントリー状態から追加操作によりエントリーされてデータの場合
-                                        .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.noentry
+                                        .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                                     Case Else
                                         ' none・・・エントリー済みのデータの場合
-                                        .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.delete
+                                        .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                         'CTS-1509　TSI設定でグループから外した場合　start
                                         If CGroupAbbr.IsLinkToTsi(TsiList, objTempGroupAbbr) = True Then
@@ -197,7 +197,7 @@ Namespace Utility
             ' returns OK with no prompt when the entry is noentry or the send group is unchanged.
             ' It returns No, with nothing changed, when the user declines.
             Dim msg As CMessageBox
-            If objEditGroupAbbr.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.noentry Then
+            If objEditGroupAbbr.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                 Return DialogResult.OK
             End If
             If objEditGroupAbbr.WhatIsMySendGroup = objOriginalGroupAbbr.WhatIsMySendGroup Then
@@ -234,12 +234,12 @@ Namespace Utility
             ' noentry stay as they are. Unlike RemoveAbbrData, TSI rows are not touched here.
             With objGroupAbbr
                 Select Case .EditFlag
-                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.none, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.edit
-                        .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.delete
-                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.add
-                        .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.noentry
-                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.can_add, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.unknown
-                        .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.noentry
+                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                        .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                        .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                        .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
                 .SetDefault(False)
                 ' Program keys that point at this group are cleared whatever the flag was.

@@ -82,7 +82,7 @@ Namespace Utility
             ' 機種間コピーの場合は送信タイプはチェックしない
             If blnDoSendTypeNoneCheck Then
                 ' スキャンを使用しない場合
-                If objProgramKey.WhatIsMyTargetModel() = TargetModelType.ColorModel Then
+                If objProgramKey.WhatIsMyTargetModel() = TargetModelType.Color Then
                     ' When blnDoSendTypeNoneCheck is False, as ImportDataValidator passes, both
                     ' this color-model check and the None check below are skipped. A color target
                     ' must have scan setting enabled.
@@ -174,7 +174,7 @@ Namespace Utility
                     ' earlier CanNotEdit is not cleared here. strErrorResource is reused, but
                     ' Validator clears it on every call.
                     If .IsEntry AndAlso Not Validator(objProgramKey, strErrorResource, sUseBoxID, False, devDate) Then
-                        .EditFlag = EEditFlag.CanNotEdit
+                        .EditFlag = EEditFlag.OnError
                     End If
                 End With
             Next
@@ -210,7 +210,7 @@ Namespace Utility
             For Each objProgramKey As DataObjectV40.Device.Address.CProgramKey In objProgramKeyCollection
                 With objProgramKey
                     Select Case .EditFlag
-                        Case EEditFlag.Add, EEditFlag.Update, EEditFlag.Import
+                        Case EEditFlag.Appended, EEditFlag.Modified, EEditFlag.Appended
                             ' Entry数カウント
                             intEntryCount += 1
                     End Select
@@ -317,10 +317,10 @@ Namespace Utility
                         Dim oldEditFlag As EEditFlag = .EditFlag
                         .SetDefault(False)
                         Select Case oldEditFlag
-                            Case EEditFlag.Update
-                                .EditFlag = EEditFlag.Delete
+                            Case EEditFlag.Modified
+                                .EditFlag = EEditFlag.Deleted
                             Case Else
-                                .EditFlag = EEditFlag.Cancel
+                                .EditFlag = EEditFlag.NotRegistered
                         End Select
 
                     End If
@@ -369,10 +369,10 @@ JumpOut:
                         Dim oldEditFlag As EEditFlag = .EditFlag
                         .SetDefault(False)
                         Select Case oldEditFlag
-                            Case EEditFlag.Update
-                                .EditFlag = EEditFlag.Delete
+                            Case EEditFlag.Modified
+                                .EditFlag = EEditFlag.Deleted
                             Case Else
-                                .EditFlag = EEditFlag.Cancel
+                                .EditFlag = EEditFlag.NotRegistered
                         End Select
 
                     End If
@@ -457,10 +457,10 @@ JumpOut:
                         Select Case objProgramKey.WhatIsMySendMode
                             Case SendModeType.SipFax, SendModeType.IpAddressFax
                                 Select Case objProgramKey.WhatIsMyTargetModel
-                                    Case TargetModelType.ColorModel
+                                    Case TargetModelType.Color
                                         .Add(New CComboBoxListItem( _
                                             "Pdf", CResource.GetResource("ScanFaxType_Pdf")))
-                                    Case TargetModelType.MonoModel
+                                    Case TargetModelType.Monochrome
                                         .Add(New CComboBoxListItem( _
                                             "Tiff", CResource.GetResource("FaxIfaxType_Tiff")))
                                 End Select
@@ -1477,7 +1477,7 @@ JumpOut:
                 ' listed adds none.
                 Select Case objDeviceInfo.WhatIsMyMarketArea()
                     ' Asian
-                    Case MarketAreaType.Asia
+                    Case MarketAreaType.Japan
                         .Add(New CComboBoxListItem( _
                             "JapanesePostCard", CResource.GetResource("SizeCode_JapanesePostCard")))
                         .Add(New CComboBoxListItem( _
@@ -1677,7 +1677,7 @@ JumpOut:
                     Case SendModeType.SipFax, SendModeType.IpAddressFax
                         '2010/07/02 iOpPh No.24追加に伴う設定
                         Select Case objProgramKey.WhatIsMyTargetModel()
-                            Case TargetModelType.ColorModel
+                            Case TargetModelType.Color
                                 .ScanConfiguration.FileFormat = "Pdf"
                             Case Else
                                 .ScanConfiguration.FileFormat = "Pdf"
@@ -1712,12 +1712,12 @@ JumpOut:
                 ' CanNotEditCancel become Delete. Any other flag, such as an existing Cancel or
                 ' Delete, is left as it is.
                 Select Case .EditFlag
-                    Case EEditFlag.Add, EEditFlag.Import
-                        .EditFlag = EEditFlag.Cancel
-                    Case EEditFlag.Update
-                        .EditFlag = EEditFlag.Delete
-                    Case EEditFlag.CanNotEdit, EEditFlag.CanNotEditCancel
-                        .EditFlag = EEditFlag.Delete
+                    Case EEditFlag.Appended, EEditFlag.Appended
+                        .EditFlag = EEditFlag.NotRegistered
+                    Case EEditFlag.Modified
+                        .EditFlag = EEditFlag.Deleted
+                    Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
+                        .EditFlag = EEditFlag.Deleted
                 End Select
                 ' 対象キーの内容を削除
                 .Name = ""

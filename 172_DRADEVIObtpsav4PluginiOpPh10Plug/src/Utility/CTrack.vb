@@ -56,7 +56,7 @@ Public Class CTrack
         strErrorResource = ""
         '入力チェック
         If Define.Validater.Execute(objAuthSetting, objTrackInfo.TrackSetting) = False Then
-            objTrackInfo.EditFlag = EEditFlag.Invalid
+            objTrackInfo.EditFlag = EEditFlag.NotRegistered
             strErrorResource = CValidateError.ToResource(Define.Validater.ErrorStatus, Define.Validater.ErrorFormatPatternValue)
             Return False
         End If
@@ -65,14 +65,14 @@ Public Class CTrack
             ' The failing item is recorded on Define.Validater, which also holds ErrorStatus from
             ' the input check, so the password field is reported as the cause.
             Define.Validater.ErrorItem_TRACK_SETTING = Define.Constant.Fixed.TRACK_SETTING.TrackPassword
-            objTrackInfo.EditFlag = EEditFlag.Invalid
+            objTrackInfo.EditFlag = EEditFlag.NotRegistered
             strErrorResource = "Error_PasswordAgreement"
             Return False
         End If
         ' intListIndex keeps the entry from matching itself. In password mode passwords are
         ' compared, otherwise names.
         If IsDuplicate(objTrackInfo, intListIndex, objTrackCollection, objAuthSetting.TrackMode.TrackType) = True Then
-            objTrackInfo.EditFlag = EEditFlag.Duplicate
+            objTrackInfo.EditFlag = EEditFlag.OnErrorDuplicate
             If objAuthSetting.TrackMode.TrackType = "Password" Then
                 Define.Validater.ErrorItem_TRACK_SETTING = Define.Constant.Fixed.TRACK_SETTING.TrackPassword
                 strErrorResource = "ValidateError_PasswordDuplicated"
@@ -102,7 +102,7 @@ Public Class CTrack
         '状態チェック
         For Each objTrackInfo As Device.UserAuth.CTrackInfo In objTrackCollection
             Select Case objTrackInfo.EditFlag
-                Case EEditFlag.Add   '追加項目の場合
+                Case EEditFlag.Appended   '追加項目の場合
                     'データ（上限）がnothingの場合はデータを再セット
                     If Not objTrackInfo Is Nothing Then
                         InitLimitValue(objTrackInfo.TrackSetting)
@@ -137,17 +137,17 @@ Public Class CTrack
                 End If
                 '状態チェック
                 Select Case .Item(intIndex).EditFlag
-                    Case EEditFlag.Delete    '削除項目の場合　Validationを通さない
+                    Case EEditFlag.Deleted    '削除項目の場合　Validationを通さない
                     Case Else
                         If Validator(objAuthSetting, objSecurity, .Item(intIndex), intIndex, objTrackCollection, strErrorResource) = True Then
                             ' With 3 original entries, indexes 3 and above are new and become Add.
                             If intIndex > objOriginalTrackCollection.Count - 1 Then
-                                .Item(intIndex).EditFlag = EEditFlag.Add
+                                .Item(intIndex).EditFlag = EEditFlag.Appended
                             Else
                                 If .Item(intIndex).Equals(objOriginalTrackCollection.Item(intIndex)) = True Then
-                                    .Item(intIndex).EditFlag = EEditFlag.NoModify
+                                    .Item(intIndex).EditFlag = EEditFlag.Registered
                                 Else
-                                    .Item(intIndex).EditFlag = EEditFlag.Modify
+                                    .Item(intIndex).EditFlag = EEditFlag.Modified
                                 End If
                             End If
                         End If
@@ -283,7 +283,7 @@ Public Class CTrack
         Dim intCount As Integer = 0
         For index As Integer = 0 To objFromData.Count - 1
             Dim objWidgetTrackData As New Device.UserAuth.CTrackInfo
-            objWidgetTrackData.EditFlag = EEditFlag.Add
+            objWidgetTrackData.EditFlag = EEditFlag.Appended
             v4.DataConvertV40.UnityToUnity.V20toV40.UserAuth.CTrack.ConvertTrackSetting(objFromData.Item(index).TrackSetting, objWidgetTrackData.TrackSetting)
             ' Turns on black-and-white print, color print and color send for every converted
             ' entry.
@@ -313,7 +313,7 @@ Public Class CTrack
         For index As Integer = 0 To objFromData.Count - 1
             ' The source entries are changed in place (flag, permissions or counters) before they
             ' are added to objToData.
-            objFromData.Item(index).EditFlag = EEditFlag.Add
+            objFromData.Item(index).EditFlag = EEditFlag.Appended
             ' With blnDoEnableInit True, permissions are turned on and counters keep their values.
             ' With False, permissions stay as they were and every counter is set to zero.
             If blnDoEnableInit = True Then

@@ -75,7 +75,7 @@ Namespace Utility
             ' the resource is built from Define.Validater's status and pattern values, read right
             ' after Execute.
             If Not (Define.Validater.Execute(objUserInfo.AuthUserSetting)) Then
-                objUserInfo.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ErrorData
+                objUserInfo.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
                 strErrorResource = CValidateError.ToResource(Define.Validater.ErrorStatus _
                  , Define.Validater.ErrorFormatPatternValue)
                 Return (False)
@@ -87,7 +87,7 @@ Namespace Utility
                     ' The failing field is recorded in the shared Define.Validater state as well
                     ' as in the resource key.
                     Define.Validater.ErrorItem_AUTH_USER_SETTING = Define.Constant.Fixed.AUTH_USER_SETTING.Password
-                    objUserInfo.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ErrorData
+                    objUserInfo.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
                     strErrorResource = "Error_PasswordAgreement"
                     Return (False)
                 End If
@@ -112,7 +112,7 @@ Namespace Utility
                         Next
 
                         If blnExist = False Then
-                            objUserInfo.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ErrorData
+                            objUserInfo.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
                             strErrorResource = "ValidateError_TrackNameNoEntry"
                             Return (False)
                         End If
@@ -160,7 +160,7 @@ Namespace Utility
                 ' 他のファンクションではチェックしないこと。
                 If intIdx > -1 Then
                     ' A duplicate name marks the entry DuplicateData rather than ErrorData.
-                    objUserInfo.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DuplicateData
+                    objUserInfo.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     strErrorResource = "ValidateError_UserNameDuplicated"
                     Return (False)
                 End If
@@ -285,7 +285,7 @@ Namespace Utility
 
             For Each objUser As DataObjectV40.Device.UserAuth.CUserInfo In objUserCollection
                 Select Case objUser.EditFlag
-                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.InsertData
+                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
 
                         If Not (objUser Is Nothing) Then
                             ' Limits that are switched off are reset to "0" before validation.
@@ -370,11 +370,11 @@ Namespace Utility
                             ' index becomes Normal, and anything else becomes UpdateData. Entries
                             ' that fail keep whatever flag Validator left.
                             If i > objOriginalUserCollection.Count - 1 Then
-                                .Item(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.InsertData
+                                .Item(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
                             ElseIf .Item(i).Equals(objOriginalUserCollection.Item(i)) Then
-                                .Item(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Normal
+                                .Item(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
                             Else
-                                .Item(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.UpdateData
+                                .Item(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                             End If
                         End If
                     End If
@@ -570,7 +570,7 @@ Namespace Utility
                 ' validation.
                 For intCount = 0 To .Count - 1
                     '変更区分を追加状態にする
-                    .Item(intCount).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.InsertData
+                    .Item(intCount).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
 
                     'リファレンス情報のグループを初期化する
                     InitReferGroupList(.Item(intCount))

@@ -1,4 +1,3 @@
-Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define
 
 Namespace Define.Constant
 

@@ -52,12 +52,13 @@ Public Class AuthRestoreCompletePanel
                     '## 認証仕様に応じた修正 ##
                     Select Case m_AuthRestoreSetting.LastErrorInfo
                         ' A failure from card authentication job log management hides the log
-                        ' button. Any other failure shows it.
-                        Case ComSequence.CSdkSequence.ESDKLIBERROR.ESDKLIBERROR_ICC_I_CARDAUTHJOBLOGMANAGEMENT_DELETEJOBLOG, _
-                                ComSequence.CSdkSequence.ESDKLIBERROR.ESDKLIBERROR_ICC_I_CARDAUTHJOBLOGMANAGEMENT_GETPROPERTY, _
-                                ComSequence.CSdkSequence.ESDKLIBERROR.ESDKLIBERROR_ICC_I_CARDAUTHJOBLOGMANAGEMENT_SETPROPERTY, _
-                                ComSequence.CSdkSequence.ESDKLIBERROR.ESDKLIBERROR_ICC_I_CARDAUTHJOBLOGMANAGEMENT_STARTGETJOBLOG, _
-                                ComSequence.CSdkSequence.ESDKLIBERROR.ESDKLIBERROR_ICC_I_CARDAUTHJOBLOGMANAGEMENT_STOPGETJOBLOG
+                        ' button. Any other failure shows it. (SdkLib V40 names none of the log
+                        ' errors: these are the five codes the sibling plug-ins hide the button for.)
+                        Case ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHDATA, _
+                                ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHSERVER, _
+                                ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE, _
+                                ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_SECURITY_MODE, _
+                                ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_MARKETAREA
                             btnLog_Acs.Visible = False
                         Case Else
                             btnLog_Acs.Visible = True

@@ -96,20 +96,20 @@ Public Class AuthRestoreConfirmPanel
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function DoUserSetting(ByVal objAuthSetting As CAuthSetting) As Boolean
-        ' True only for User and User_IC. None, Jpn_User, Jpn_User_IC, User_Pas and any unlisted
-        ' mode give False.
+        ' True only for UserAuth and UserAuthAndTrack. None, TrackAccount, TrackPasswordOnly,
+        ' MiddleServer and any unlisted mode give False.
         Select Case objAuthSetting.SimpleAuthenticateMode
             Case CAuthSetting.EAuthModeSimple.None
                 Return False            'CX630
-            Case CAuthSetting.EAuthModeSimple.Jpn_User
+            Case CAuthSetting.EAuthModeSimple.TrackAccount
                 Return False            'BH22x
-            Case CAuthSetting.EAuthModeSimple.Jpn_User_IC
+            Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                 Return False            'BH22x
-            Case CAuthSetting.EAuthModeSimple.User
+            Case CAuthSetting.EAuthModeSimple.UserAuth
                 Return True            'CX630
-            Case CAuthSetting.EAuthModeSimple.User_IC
+            Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True            'BH22x
-            Case CAuthSetting.EAuthModeSimple.User_Pas
+            Case CAuthSetting.EAuthModeSimple.MiddleServer
                 Return False            '2014年秋冬
             Case Else
                 Return False
@@ -117,22 +117,22 @@ Public Class AuthRestoreConfirmPanel
     End Function
 
     ''' <summary>
-    ''' True only for Jpn_User, Jpn_User_IC and User_IC. User_IC is the only mode for which both
-    ''' this and DoUserSetting return True. User_Pas and None are False in both.
+    ''' True only for TrackAccount, TrackPasswordOnly and UserAuthAndTrack. UserAuthAndTrack is the
+    ''' only mode for which both this and DoUserSetting return True. MiddleServer and None are False in both.
     ''' </summary>
     Public Function DoTrackSetting(ByVal objAuthSetting As CAuthSetting) As Boolean
         Select Case objAuthSetting.SimpleAuthenticateMode
             Case CAuthSetting.EAuthModeSimple.None
                 Return False    'CX630
-            Case CAuthSetting.EAuthModeSimple.Jpn_User
+            Case CAuthSetting.EAuthModeSimple.TrackAccount
                 Return True     'BH22x
-            Case CAuthSetting.EAuthModeSimple.Jpn_User_IC
+            Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                 Return True    'BH22x
-            Case CAuthSetting.EAuthModeSimple.User
+            Case CAuthSetting.EAuthModeSimple.UserAuth
                 Return False     'CX630
-            Case CAuthSetting.EAuthModeSimple.User_IC
+            Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True    'BH22x
-            Case CAuthSetting.EAuthModeSimple.User_Pas
+            Case CAuthSetting.EAuthModeSimple.MiddleServer
                 Return False    '2014年秋冬
             Case Else
                 Return False
@@ -166,6 +166,28 @@ Public Class AuthRestoreConfirmPanel
 
         Return sResoPath
     End Function
+
+    ''' <summary>
+    ''' Lists what the restore writes: the auth mode, and the user and track counts where the
+    ''' mode has users or tracks.
+    ''' </summary>
+    Private Sub setListView()
+        Dim objAuthentication As DataObjectV40.Device.CAuthentication = Me.m_AuthRestoreSetting.Device.DeviceData.Authentication
+        Dim intMax, intEntry, intEmpty, intError As Integer
+
+        Me.lstRestoreData.Columns.Add("", 220)
+        Me.lstRestoreData.Columns.Add("", 320)
+        Me.lstRestoreData.Items.Add(New ListViewItem(New String() {Library.CResource.GetResource("ListColumn_AuthModeSetting", "", ""), CWizardResource.GetAuthModeDisplayExpression(objAuthentication.AuthSetting)}))
+        If Me.IsAuthSettingNone(objAuthentication.AuthSetting) Then Return
+        If Me.DoUserSetting(objAuthentication.AuthSetting) Then
+            Utility.CUser.DataCount(objAuthentication, intMax, intEntry, intEmpty, intError)
+            Me.lstRestoreData.Items.Add(New ListViewItem(New String() {Library.CResource.GetResource("GUI.Main.AuthRestore.UserCount", "", ""), intEntry.ToString()}))
+        End If
+        If Me.DoTrackSetting(objAuthentication.AuthSetting) Then
+            Utility.CTrack.DataCount(objAuthentication, intMax, intEntry, intEmpty, intError)
+            Me.lstRestoreData.Items.Add(New ListViewItem(New String() {Library.CResource.GetResource("GUI.Main.AuthRestore.TrackCount", "", ""), intEntry.ToString()}))
+        End If
+    End Sub
 
 End Class
 End Namespace

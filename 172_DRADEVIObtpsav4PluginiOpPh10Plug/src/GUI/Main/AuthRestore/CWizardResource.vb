@@ -22,9 +22,9 @@ Namespace GUI.Main.AuthRestore
                     Return GetResource("AuthModeSimple_UserAuth", "", "")
                 Case UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-                ' VolatileUsers returns the same empty string as an unrecognized mode, so callers
+                ' ErrorMode returns the same empty string as an unrecognized mode, so callers
                 ' cannot tell the two apart from the result.
-                Case UserAuth.CAuthSetting.EAuthModeSimple.VolatileUsers
+                Case UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
                     Return ""
                 Case Else
                     Return ""

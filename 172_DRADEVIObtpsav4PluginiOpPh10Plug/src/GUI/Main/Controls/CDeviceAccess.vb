@@ -67,7 +67,7 @@ Namespace GUI.Main.Controls
 					Me.setCommonSetting(.CommonSetting, objDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.DeviceGeneralInfo.MarketArea = "Japan")
 
 					With .ImportLimitSetting
-						.Limit = psa.v2.Library.DeviceImportLib.Constant.Fixed.ELimit.NONE
+						.Limit = psa.v2.Library.DeviceImportLib.Constant.Fixed.ELimit.LIMIT_NO
 						.ListStartRowCount = intListStartRowCount		'開始行
 						.ListSelectRowCount = intListSelectRowCount	'同時表示行数
 					End With
@@ -93,7 +93,7 @@ Namespace GUI.Main.Controls
 						' This flag comes from WhatIsMyMarketArea. The common setting instead
 						' compares the MarketArea string with "Japan", so the two flags can
 						' differ.
-						If objDeviceInfo.WhatIsMyMarketArea() = CEnumDefine.MarketAreaType.MA_Japan Then
+						If objDeviceInfo.WhatIsMyMarketArea() = CEnumDefine.MarketAreaType.Japan Then
 							'日本
 							.IsJapan = True
 						Else
@@ -113,13 +113,13 @@ Namespace GUI.Main.Controls
 				'Resultの判定
 				Select Case .Result.Status
 
-					Case psa.v2.Library.DeviceImportLib.Constant.Fixed.EStatus.NORMAL	'正常終了
+					Case psa.v2.Library.DeviceImportLib.Constant.Fixed.EStatus.OK	'正常終了
 
 						'略称の結合処理
 						Select Case .Result.LimitListSelect
-							Case psa.v2.Library.DeviceImportLib.Constant.Fixed.ELimitListSelect.ALL
+							Case psa.v2.Library.DeviceImportLib.Constant.Fixed.ELimitListSelect.START_ROW
 								intProcessStartIndex = 0
-							Case psa.v2.Library.DeviceImportLib.Constant.Fixed.ELimitListSelect.SELECT
+							Case psa.v2.Library.DeviceImportLib.Constant.Fixed.ELimitListSelect.SELECT_ROW
 								intProcessStartIndex = intSelectRow
 						End Select
 						' The merge starts at 0 when ALL was chosen, or at the caller's selected
@@ -135,7 +135,7 @@ Namespace GUI.Main.Controls
 							strErrorNo = "Message_FailedDataLoad"
 						End If
 
-					Case psa.v2.Library.DeviceImportLib.Constant.Fixed.EStatus.ERROR	'異常終了
+					Case psa.v2.Library.DeviceImportLib.Constant.Fixed.EStatus.NONE	'異常終了
 
 						'データの読み込みに失敗しました。[%1]
 						strErrorNo = "Message_FailedDataLoad"
@@ -185,7 +185,7 @@ Namespace GUI.Main.Controls
                     Me.setCommonSetting(.CommonSetting, objDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.DeviceGeneralInfo.MarketArea = "Japan")
 
 					With .ImportLimitSetting
-						.Limit = psa.v2.Library.DeviceImportLib.Constant.Fixed.ELimit.ADMINISTRATOR
+						.Limit = psa.v2.Library.DeviceImportLib.Constant.Fixed.ELimit.LIMIT_YES
 						' Only the free slots may be filled. For example, with room for 100
 						' entries and 95 registered, at most 5 rows can be imported.
 						.LimitMaxRowCount = Utility.CTrack.GetEmptyCount(objDeviceInfo.DeviceData.Authentication)		'最大登録件数-現在の登録件数
@@ -216,7 +216,7 @@ Namespace GUI.Main.Controls
 				'Resultの判定
 				Select Case .Result.Status
 
-					Case psa.v2.Library.DeviceImportLib.Constant.Fixed.EStatus.NORMAL	'正常終了
+					Case psa.v2.Library.DeviceImportLib.Constant.Fixed.EStatus.OK	'正常終了
 
 						'IDPWユーザオブジェクト->V4ユーザーオブジェクト
 						objTrackCollection = psa.v4.DataConvertV40.UnityToUnity.V20toV40.UserAuth.CTrack.CreateCollection(.Result.DataObject.DeviceData.Authentication.TrackCollection)
@@ -238,7 +238,7 @@ Namespace GUI.Main.Controls
 							strErrorNo = "Message_FailedDataLoad"
 						End If
 
-					Case psa.v2.Library.DeviceImportLib.Constant.Fixed.EStatus.ERROR	'異常終了
+					Case psa.v2.Library.DeviceImportLib.Constant.Fixed.EStatus.NONE	'異常終了
 
 						'データの読み込みに失敗しました。[%1]
 						strErrorNo = "Message_FailedDataLoad"

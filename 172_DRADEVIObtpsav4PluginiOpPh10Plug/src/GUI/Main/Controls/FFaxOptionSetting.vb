@@ -16,7 +16,7 @@ Public Class FFaxOptionSetting
     'ファクス送信モード
     Private mySendMode As CEnumDefine.SendModeType = CEnumDefine.SendModeType.Fax
     'デバイスタイプ
-    Private myDeviceType As CEnumDefine.TargetModelType = CEnumDefine.TargetModelType.Mono
+    Private myDeviceType As CEnumDefine.TargetModelType = CEnumDefine.TargetModelType.Monochrome
 #End Region
 
 #Region "コンストラクタ"
@@ -181,7 +181,7 @@ Public Class FFaxOptionSetting
             myDeviceType = CEnumDefine.TargetModelType.Color
         Else
             'モノクロ
-            myDeviceType = CEnumDefine.TargetModelType.Mono
+            myDeviceType = CEnumDefine.TargetModelType.Monochrome
         End If
     End Sub
 #End Region

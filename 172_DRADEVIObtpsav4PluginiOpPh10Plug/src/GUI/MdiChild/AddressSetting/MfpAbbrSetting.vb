@@ -179,7 +179,7 @@ Namespace GUI.MdiChild.AddressSetting
             ' Tag holds the zero-based collection index, AbbrNo - 1, so AbbrNo "12" is stored as
             ' 11. GetObjectIndex reads it back, so every handler works on the collection through
             ' this tag and not through the row position.
-            lstItem = .Items.Add(GetItemData(objAbbr, 0), CUCtlIconListAddress.GetImageIndex(objAbbr))
+            lstItem = .Items.Add(GetItemData(objAbbr, 0), UCtlIconListAddress.GetImageIndex(objAbbr))
             With lstItem
 
               For i = 1 To m_ParameterInfo.AbbrListColumn.Count - 1
@@ -232,7 +232,7 @@ Namespace GUI.MdiChild.AddressSetting
 
         objAbbr = Me.GetAbbr(GetObjectIndex(objListViewItem))
 
-        .ImageIndex = CUCtlIconListAddress.GetImageIndex(objAbbr)
+        .ImageIndex = UCtlIconListAddress.GetImageIndex(objAbbr)
 
         With .SubItems
 
@@ -488,10 +488,10 @@ Namespace GUI.MdiChild.AddressSetting
             .EditFlag = i
           Else
             Select Case i
-              Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Invalid
-                .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
-              Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Valid
-                .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
+              Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+              Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
               Case Else
             End Select
           End If
@@ -531,10 +531,10 @@ Namespace GUI.MdiChild.AddressSetting
           DeviceData.EditFlag = EditFlag
         Else
           Select Case EditFlag
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Invalid
-              DeviceData.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Valid
-              DeviceData.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+              DeviceData.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+              DeviceData.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
             Case Else
           End Select
         End If
@@ -607,10 +607,10 @@ Namespace GUI.MdiChild.AddressSetting
                 .EditAbbr.EditFlag = beforeEditFlag
               Else
                 Select Case beforeEditFlag
-                  Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Invalid
-                    .EditAbbr.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
-                  Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Valid
-                    .EditAbbr.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
+                  Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    .EditAbbr.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                  Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                    .EditAbbr.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                   Case Else
                 End Select
               End If
@@ -641,6 +641,33 @@ Namespace GUI.MdiChild.AddressSetting
 #End Region
 
 #Region "選択状態によるボタン制御"
+
+    ''' <summary>
+    ''' Sets the buttons, context items and menu items by the selection: edit when every selected
+    ''' send mode may be edited, delete and copy when a selected row holds an entry (copy only as
+    ''' many as there are empty numbers), paste when the clipboard fits the empty rows below, find
+    ''' when the list has rows.
+    ''' </summary>
+    Private Sub SetButtonsEnabled()
+      If lstDial.SelectedItems.Count = 0 Then
+        SetEnabledEditButton(False)
+        SetEnabledDeleteButton(False)
+        SetEnabledCopyButton(False)
+        SetEnabledPasteButton(False)
+      Else
+        Dim objDataEmptyAll As CParameterInfo.DataEmptyStatus
+        Dim objDataEmptyUnder As CParameterInfo.DataEmptyStatus
+        Dim objDataExist As CParameterInfo.DataExistStatus
+        Dim bolAllEdited As Boolean
+        Dim bolEnableEdit As Boolean
+        GetSelectedRowStatus(objDataEmptyAll, objDataEmptyUnder, objDataExist, bolAllEdited, bolEnableEdit)
+        SetEnabledEditButton(bolEnableEdit)
+        SetEnabledDeleteButton(IsExistRegistedData(objDataExist))
+        SetEnabledCopyButton(IsExistRegistedData(objDataExist) AndAlso IsEmptyPastedData(objDataEmptyAll))
+        SetEnabledPasteButton(IsExistCopyData(objDataEmptyUnder))
+      End If
+      SetEnabledFindButton(lstDial.Items.Count > 0)
+    End Sub
 
     ''' <summary>
     ''' Needs at least one selected row, because SelectedIndices(0) is read without a check. Empty
@@ -1023,19 +1050,19 @@ Namespace GUI.MdiChild.AddressSetting
 
               ' 編集フラグの設定
               Select Case .EditFlag
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add,
-                     DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Invalid
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended,
+                     DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                  .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
+                  .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                  .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Valid
+                  .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify_Unsupport,
-                     DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Invalid3
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError,
+                     DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
-                  .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Valid
+                  .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
 
               End Select
 
@@ -1184,7 +1211,7 @@ Namespace GUI.MdiChild.AddressSetting
 
             ' Always Modify after a paste. It becomes Modify_Unsupport below if the destination
             ' check fails.
-            .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
+            .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
             .AbbrNo = tempIconNo
             .SendConfiguration.AddressInfo.SmimeSetting.AddressNo = tempIconNo
 
@@ -1235,7 +1262,7 @@ Namespace GUI.MdiChild.AddressSetting
 
           ' 宛先形式をチェックする
           If Not CAbbr.Validator(.Item(objAbbrCollectionIndex), tempName, "", strValidityDate) Then
-            .Item(objAbbrCollectionIndex).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify_Unsupport
+            .Item(objAbbrCollectionIndex).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
           End If
 
         End With
@@ -1264,7 +1291,7 @@ Namespace GUI.MdiChild.AddressSetting
 
           '機能制限によるアドレス削除を考慮
           If objAbbr.IsExist = False And _
-             objAbbr.EditFlag <> DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete Then
+             objAbbr.EditFlag <> DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted Then
             intRet = objIndex
             Exit For
           End If
@@ -1512,11 +1539,11 @@ Namespace GUI.MdiChild.AddressSetting
 
 
           'フラグを付ける
-          If Me.GetAbbr(intChangeNo).EditFlag <> DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify Then
+          If Me.GetAbbr(intChangeNo).EditFlag <> DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified Then
             ' The old slot keeps its content flagged Delete unless it was Modify, in which case it
             ' is reset to defaults.
-            Me.GetAbbr(intChangeNo).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
-          ElseIf Me.GetAbbr(intChangeNo).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify Then
+            Me.GetAbbr(intChangeNo).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+          ElseIf Me.GetAbbr(intChangeNo).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified Then
             Me.GetAbbr(intChangeNo).SetDefault(False)
           End If
 
@@ -1525,7 +1552,7 @@ Namespace GUI.MdiChild.AddressSetting
           ' The target slot is index new number - 1, so "9" is index 8. Whatever was in that slot
           ' has just been overwritten.
           Me.GetAbbr(CInt(strNewAbbrNo) - 1).AbbrNo = strNewAbbrNo
-          Me.GetAbbr(CInt(strNewAbbrNo) - 1).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
+          Me.GetAbbr(CInt(strNewAbbrNo) - 1).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
 
           ' 削除対象である宛先のOldAbbrNoを設定しておく
           Me.GetAbbr(CInt(strNewAbbrNo) - 1).OldAbbrNo = OldAbbrNo
@@ -1663,7 +1690,7 @@ Namespace GUI.MdiChild.AddressSetting
 
             If blnFoundFlg = True Then
               ' Groups holding the renumbered entry are flagged Add, not Modify.
-              .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
+              .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
               ' プログラムキーが連動している場合もプログラムキーの短縮Noを設定する必要があるためここで判断します。あるようならプログラムキーを変更します。
               If CProgramKey.IsFoundLinkGroupAbbrData(m_DeviceInfo.DeviceData.Address.ProgramKeyCollection, .GroupAbbrNo) = True Then
                 changeAbbrLink_ProgramByGroup(.GroupAbbrNo)
@@ -1707,7 +1734,7 @@ Namespace GUI.MdiChild.AddressSetting
               End If
             End With
             If blnFoundFlg = True Then
-              .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
+              .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
             End If
           End If
         End With
@@ -1735,7 +1762,7 @@ Namespace GUI.MdiChild.AddressSetting
               End If
             End With
             If blnFoundFlg = True Then
-              .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
+              .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
             End If
           End If
         End With

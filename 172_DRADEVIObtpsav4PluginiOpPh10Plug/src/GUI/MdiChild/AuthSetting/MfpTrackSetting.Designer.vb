@@ -1,6 +1,6 @@
 Namespace GUI.MdiChild.AuthSetting
 Partial Class MfpTrackSetting
-    Inherits AuthSetting.AbstractMfpView
+    Inherits DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.MdiChild.AbstractMfpView
 
     'UserControl は、コンポーネント一覧をクリーンアップするために dispose をオーバーライドします。
     <System.Diagnostics.DebuggerNonUserCode()> _

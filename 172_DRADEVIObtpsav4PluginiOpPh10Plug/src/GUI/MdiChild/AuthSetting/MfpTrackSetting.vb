@@ -103,11 +103,11 @@ Public Class MfpTrackSetting
                 Case 5
                     Return m_ParameterInfo.GetFunctionEnabled(.TrackSetting.ColorSend.IsSend)
                 Case 6
-                    Return m_ParameterInfo.GetCounterLimit(.TrackSetting.TotalPrint.IsLimitOn, .TrackSetting.TotalPrint.Limit, .TrackCounter.TotalCounter)
+                    Return m_ParameterInfo.GetCounterLimit(.TrackSetting.TotalPrint.IsLimitOn, .TrackSetting.TotalPrint.Limit, .TrackCounter.TotalCounter(False))
                 Case 7
-                    Return m_ParameterInfo.GetCounterLimit(.TrackSetting.ColorPrint.IsLimitOn, .TrackSetting.ColorPrint.Limit, .TrackCounter.ColorCounter)
+                    Return m_ParameterInfo.GetCounterLimit(.TrackSetting.ColorPrint.IsLimitOn, .TrackSetting.ColorPrint.Limit, .TrackCounter.ColorCounter(New DataObjectV40.Device.UserAuth.Parameter.CUserAndTrack))
                 Case 8
-                    Return m_ParameterInfo.GetCounterLimit(.TrackSetting.BwPrint.IsLimitOn, .TrackSetting.BwPrint.Limit, .TrackCounter.BwCounter)
+                    Return m_ParameterInfo.GetCounterLimit(.TrackSetting.BwPrint.IsLimitOn, .TrackSetting.BwPrint.Limit, .TrackCounter.BwCounter(New DataObjectV40.Device.UserAuth.Parameter.CUserAndTrack))
                 Case 9
                     Return .TrackSetting.TrackPassword
                 Case 10
@@ -254,7 +254,7 @@ Public Class MfpTrackSetting
             Using Dialog As New FEdit(m_ParameterInfo, m_DeviceInfo, True)
                 '表示をRAMの値にする
                 objInfo.IsDisplayValue = False
-                objInfo.EditFlag = EEditFlag.EditUnder
+                objInfo.EditFlag = EEditFlag.Modified
 
                 With Dialog
                     ' The new entry will be appended, so its index is the current row count.
@@ -268,7 +268,7 @@ Public Class MfpTrackSetting
 
                     If .ShowDialog() = DialogResult.OK Then
                         With .EditTrackInfo
-                            .EditFlag = EEditFlag.Add
+                            .EditFlag = EEditFlag.Appended
                             .IsDisplayValue = True
                         End With
                         ' The entry joins the collection only on OK, already flagged Add.
@@ -375,13 +375,13 @@ Public Class MfpTrackSetting
                 obj, intIndex, _
                 Me.m_DeviceInfo.DeviceData.Authentication.TrackCollection, intItemNo) Then
 
-                obj.EditFlag = EEditFlag.EditError
+                obj.EditFlag = EEditFlag.OnError
             ElseIf (intIndex + 1) > Me.GetOriginalCollection.Count Then
-                obj.EditFlag = EEditFlag.Add
+                obj.EditFlag = EEditFlag.Appended
             ElseIf obj.Equals(Me.GetOriginalInfo(intIndex)) Then
-                obj.EditFlag = EEditFlag.NoChenge
+                obj.EditFlag = EEditFlag.Registered
             Else
-                obj.EditFlag = EEditFlag.Update
+                obj.EditFlag = EEditFlag.Modified
             End If
 
         Next
@@ -452,7 +452,7 @@ Public Class MfpTrackSetting
                 If Me.GetObject(intIndex).IsError Then
                     objOrg = New CTrackInfo
                     objOrg.SetDefault()
-                ElseIf Me.GetObject(intIndex).EditFlag = EEditFlag.Add Then
+                ElseIf Me.GetObject(intIndex).EditFlag = EEditFlag.Appended Then
                     objOrg = New CTrackInfo
                     objOrg.SetDefault()
                 Else
@@ -465,11 +465,11 @@ Public Class MfpTrackSetting
                 If .ShowDialog = DialogResult.OK Then
                     '削除なし変更判定
                     If intIndex + 1 > Me.GetOriginalCollection.Count Then
-                        .EditTrackInfo.EditFlag = EEditFlag.Add
+                        .EditTrackInfo.EditFlag = EEditFlag.Appended
                     ElseIf .EditTrackInfo.Equals(Me.GetOriginalInfo(intIndex)) Then
-                        .EditTrackInfo.EditFlag = EEditFlag.NoChenge
+                        .EditTrackInfo.EditFlag = EEditFlag.Registered
                     Else
-                        .EditTrackInfo.EditFlag = EEditFlag.Update
+                        .EditTrackInfo.EditFlag = EEditFlag.Modified
                     End If
 
                     ' Replaces the collection item through the default property, so the edited
@@ -543,7 +543,7 @@ Public Class MfpTrackSetting
                         lstTrack.Items(j).Selected = False
                         lstTrack.Items(j).Remove()
                     Else
-                        .EditFlag = EEditFlag.Delete
+                        .EditFlag = EEditFlag.Deleted
                         .TrackSetting.TrackID = strCurID
                     End If
                     ' Users pointing at the deleted track ID are detached only when track settings
@@ -588,7 +588,7 @@ Public Class MfpTrackSetting
     ''' Maps a collection index (a row tag, not a row position) to its entry; the setter replaces
     ''' the entry in place.
     ''' </summary>
-    Default Private Property GetObject(ByVal intObjectIndex As Integer) As CTrackInfo
+    Private Property GetObject(ByVal intObjectIndex As Integer) As CTrackInfo
         Get
             Return Me.m_DeviceInfo.DeviceData.Authentication.TrackCollection.Item(intObjectIndex)
         End Get
@@ -692,7 +692,7 @@ Public Class MfpTrackSetting
     Private Function isSelectedErrorData() As Boolean
         For Each itm As ListViewItem In lstTrack.SelectedItems
             Select Case Me.GetObject(Me.GetObjectIndex(itm)).EditFlag
-                Case EEditFlag.EditError, EEditFlag.LimitOverError
+                Case EEditFlag.OnError, EEditFlag.OnError
                     Return True
             End Select
         Next
@@ -1066,12 +1066,12 @@ Public Class MfpTrackSetting
                     ' collection grows to 8 entries it gets "8". An overwritten slot keeps the
                     ' TrackID it already had.
                     strPasteID = m_DeviceInfo.DeviceData.Authentication.TrackCollection.Count.ToString
-                    editFlag = EEditFlag.Add
+                    editFlag = EEditFlag.Appended
                 Else
                     'UPDATEの場合
                     intPasteObjectIndex = intSearchedIndex
                     strPasteID = .Item(intPasteObjectIndex).TrackSetting.TrackID
-                    editFlag = EEditFlag.Update
+                    editFlag = EEditFlag.Modified
 
                     '上書き
                     .Item(intPasteObjectIndex) = objCollection(intPasteIndex).Copy
@@ -1092,7 +1092,7 @@ Public Class MfpTrackSetting
                     m_DeviceInfo.DeviceData.Authentication.AuthSetting, m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Security, _
                     .Item(intPasteObjectIndex), intPasteObjectIndex, _
                     m_DeviceInfo.DeviceData.Authentication.TrackCollection, strMessage) Then
-                    .Item(intPasteObjectIndex).EditFlag = EEditFlag.EditError
+                    .Item(intPasteObjectIndex).EditFlag = EEditFlag.OnError
                 End If
             End With
 
@@ -1196,19 +1196,19 @@ Public Class MfpTrackSetting
                                     ' made it differ from the original. An Update user returns to
                                     ' NoChenge when it now matches. Other flags are left as they
                                     ' are.
-                                    If objUserInfo.EditFlag = EEditFlag.NoChenge Then
+                                    If objUserInfo.EditFlag = EEditFlag.Registered Then
                                         If objOrg Is Nothing Then
-                                            objUserInfo.EditFlag = EEditFlag.NoChenge
+                                            objUserInfo.EditFlag = EEditFlag.Registered
                                         ElseIf objUserInfo.Equals(objOrg) Then
-                                            objUserInfo.EditFlag = EEditFlag.NoChenge
+                                            objUserInfo.EditFlag = EEditFlag.Registered
                                         Else
-                                            objUserInfo.EditFlag = EEditFlag.Update
+                                            objUserInfo.EditFlag = EEditFlag.Modified
                                         End If
-                                    ElseIf objUserInfo.EditFlag = EEditFlag.Update Then
+                                    ElseIf objUserInfo.EditFlag = EEditFlag.Modified Then
                                         If objOrg Is Nothing Then
-                                            objUserInfo.EditFlag = EEditFlag.Update
+                                            objUserInfo.EditFlag = EEditFlag.Modified
                                         ElseIf objUserInfo.Equals(objOrg) Then
-                                            objUserInfo.EditFlag = EEditFlag.NoChenge
+                                            objUserInfo.EditFlag = EEditFlag.Registered
                                         End If
                                     End If
                                 End If

@@ -396,7 +396,7 @@ Public Class MfpUserSetting
                 ' A new user owns no boxes yet.
                 .UserBoxCount = 0
                 If .ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    .EditUserInfo.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Append
+                    .EditUserInfo.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
                     .EditUserInfo.IsDisplayValue = True
                     Me.m_DeviceInfo.DeviceData.Authentication.UserCollection.Add(.EditUserInfo)
 
@@ -581,7 +581,7 @@ Public Class MfpUserSetting
 
                     ' A failed validation gives Validator, which takes the place of Append,
                     ' AllEdited or Edited.
-                    objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Validator
+                    objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.OnError
 
                 Else
 
@@ -589,16 +589,16 @@ Public Class MfpUserSetting
                     If intLstItemIndex + 1 > Me.GetOriginalCollection.Count Then
                         'このメソッドを参照しているところでは新規追加行の同一データ編集が帰ってくることはない
                         '新規レコードの編集前状態を引数が上書きしている
-                        objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Append
+                        objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
 
                     ElseIf objUserInfo.Equals(Me.GetOriginalInfo(intLstItemIndex)) Then
                         ' The user matches its original, so this bulk edit left it unchanged.
                         ' AllEdited is the flag set in that case.
-                        objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.AllEdited
+                        objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
 
                         'それ以外
                     Else
-                        objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Edited
+                        objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
 
                     End If
 
@@ -723,7 +723,7 @@ Public Class MfpUserSetting
                 objUserInfoOrg.SetDefault()
 
                 '追加データのとき
-            ElseIf (Me.GetObject(intSelectedListViewItemIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.Append) Then
+            ElseIf (Me.GetObject(intSelectedListViewItemIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended) Then
                 objUserInfoOrg = New Device.UserAuth.CUserInfo
                 objUserInfoOrg.SetDefault()
 
@@ -751,15 +751,15 @@ Public Class MfpUserSetting
                 If intSelectedListViewItemIndex + 1 > Me.GetOriginalCollection.Count Then
 
                     '追加データだったら
-                    .EditUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Append
+                    .EditUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
 
                 ElseIf .EditUserInfo.Equals(Me.GetOriginalInfo(intSelectedListViewItemIndex)) Then
                     'データが変更されていなかったら
-                    .EditUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.AllEdited
+                    .EditUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
 
                 Else
                     'データを変更した場合
-                    .EditUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Edited
+                    .EditUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
 
                 End If
 
@@ -933,7 +933,7 @@ Public Class MfpUserSetting
     '   処理の修正の履歴
     '
     '----------------------------------------------------------------------
-    Private Default Property GetObject(ByVal intObjectIndex As Integer) As DataObjectV40.Device.UserAuth.CUserInfo
+    Private Property GetObject(ByVal intObjectIndex As Integer) As DataObjectV40.Device.UserAuth.CUserInfo
         Get
             ' The index is a collection index, not a list position; the two are equal while Tags
             ' hold. The setter replaces the user object in the collection.
@@ -1049,9 +1049,9 @@ Public Class MfpUserSetting
 
         For Each objLvItem As ListViewItem In Me.lstUser.SelectedItems
             Select Case Me.GetObject(Me.GetObjectIndex(objLvItem)).EditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.Validator
+                Case Device.Common.CEnumDefine.EEditFlag.OnError
                     Return True
-                Case Device.Common.CEnumDefine.EEditFlag.ValidatorError
+                Case Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return True
                 Case Else
                     ' 処理なし
@@ -1552,7 +1552,7 @@ Public Class MfpUserSetting
                         intObjectIndex = .Count - 1
                         ' DataList上のインデックスを取得
                         strAuthNo = (m_DeviceInfo.DeviceData.Authentication.UserCollection.Count).ToString
-                        object_garbage = Device.Common.CEnumDefine.EEditFlag.Append
+                        object_garbage = Device.Common.CEnumDefine.EEditFlag.Appended
                     Else
                         '最大数をオーバーしていたら終了
                         Exit For
@@ -1563,7 +1563,7 @@ Public Class MfpUserSetting
                     ' Pasting over an existing row keeps that row's AuthNo; the pasted copy's own
                     ' AuthNo is overwritten below.
                     strAuthNo = .Item(intObjectIndex).AuthUserSetting.AuthNo
-                    object_garbage = Device.Common.CEnumDefine.EEditFlag.Edited
+                    object_garbage = Device.Common.CEnumDefine.EEditFlag.Modified
                     '貼付
                     .Item(intObjectIndex) = objUserInfoCopy.Item(intTargetIndex).Copy
                 End If
@@ -1591,7 +1591,7 @@ Public Class MfpUserSetting
 
                     ' A pasted user that fails validation is still kept, flagged Validator.
                     ' isSelectedErrorData then keeps Copy disabled for it.
-                    .Item(intObjectIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.Validator
+                    .Item(intObjectIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.OnError
                 End If
 
             End With
@@ -1785,7 +1785,7 @@ Public Class MfpUserSetting
                         objUserInfo.UserAuthData.CardType = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.CardAuthSetting.CardType
                         ' The user is flagged Edited only when it now differs from its original.
                         If (Me.GetOriginalInfo(Me.GetObjectIndex(lvi)).Equals(objUserInfo)) = False Then
-                            objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Edited
+                            objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                         End If
                         Me.GetObject(Me.GetObjectIndex(lvi)) = objUserInfo
                     End If

@@ -100,22 +100,22 @@ Public Class MfpDeviceInfo
     ''' --------------------------------------------------------------------------------
     Private Overloads Function getIconIndex(ByVal currentStatus As CPrinterStatus.EDevicePrinterStatus) As Integer
         ' Returns an index into imgStatus, the state image list of lstDeviceStatus, so images 0, 1
-        ' and 2 must exist in its image stream. Down gives 1; Warming_up, Jam and Paused give 2;
+        ' and 2 must exist in its image stream. Fatal gives 1; Caution, Error1 and Error2 give 2;
         ' every other state, including Unknown and any value not listed, gives 0.
         Select Case currentStatus
-            Case CPrinterStatus.EDevicePrinterStatus.Idle
+            Case CPrinterStatus.EDevicePrinterStatus.Ready
                 Return 0
-            Case CPrinterStatus.EDevicePrinterStatus.Printing
+            Case CPrinterStatus.EDevicePrinterStatus.NotReady
                 Return 0
-            Case CPrinterStatus.EDevicePrinterStatus.Warming_up
+            Case CPrinterStatus.EDevicePrinterStatus.Caution
                 Return 2
-            Case CPrinterStatus.EDevicePrinterStatus.Jam
+            Case CPrinterStatus.EDevicePrinterStatus.Error1
                 Return 2
-            Case CPrinterStatus.EDevicePrinterStatus.Paused
+            Case CPrinterStatus.EDevicePrinterStatus.Error2
                 Return 2
-            Case CPrinterStatus.EDevicePrinterStatus.Shutdown
+            Case CPrinterStatus.EDevicePrinterStatus.Attention
                 Return 0
-            Case CPrinterStatus.EDevicePrinterStatus.Down
+            Case CPrinterStatus.EDevicePrinterStatus.Fatal
                 Return 1
             Case CPrinterStatus.EDevicePrinterStatus.Unknown
                 Return 0
@@ -135,19 +135,19 @@ Public Class MfpDeviceInfo
         ' Uses the same mapping as the printer overload, so change both together to keep printer
         ' and scanner icons matching.
         Select Case currentStatus
-            Case CScannerStatus.EDeviceScannerStatus.Idle
+            Case CScannerStatus.EDeviceScannerStatus.Ready
                 Return 0
-            Case CScannerStatus.EDeviceScannerStatus.Scanning
+            Case CScannerStatus.EDeviceScannerStatus.NotReady
                 Return 0
-            Case CScannerStatus.EDeviceScannerStatus.Warming_up
+            Case CScannerStatus.EDeviceScannerStatus.Caution
                 Return 2
-            Case CScannerStatus.EDeviceScannerStatus.Jam
+            Case CScannerStatus.EDeviceScannerStatus.Error1
                 Return 2
-            Case CScannerStatus.EDeviceScannerStatus.Paused
+            Case CScannerStatus.EDeviceScannerStatus.Error2
                 Return 2
-            Case CScannerStatus.EDeviceScannerStatus.Shutdown
+            Case CScannerStatus.EDeviceScannerStatus.Attention
                 Return 0
-            Case CScannerStatus.EDeviceScannerStatus.Down
+            Case CScannerStatus.EDeviceScannerStatus.Fatal
                 Return 1
             Case CScannerStatus.EDeviceScannerStatus.Unknown
                 Return 0

@@ -514,15 +514,15 @@ Public Class CResultCounterLimitSetting
                 If mySettingValueTotal > 0 Then
                     ' Because properties are passed ByRef, VB writes the new on/off state and
                     ' limit text back to the record after the call.
-                    blnTotalSetting = SetLimitSetting(.TotalPrint.IsLimitOn, .TotalPrint.Limit, mySettingValueTotal, .TotalPrint.LimitValue, CInt(objTrackInfo.TrackCounter.TotalCounter), myLimitMaxTotal, blnCanSettingOffToOnEtc)
+                    blnTotalSetting = SetLimitSetting(.TotalPrint.IsLimitOn, .TotalPrint.Limit, mySettingValueTotal, .TotalPrint.LimitValue, CInt(objTrackInfo.TrackCounter.TotalCounter(False)), myLimitMaxTotal, blnCanSettingOffToOnEtc)
                 End If
 
                 If mySettingValueColor > 0 Then
-                    blnColorSetting = SetLimitSetting(.ColorPrint.IsLimitOn, .ColorPrint.Limit, mySettingValueColor, .ColorPrint.LimitValue, CInt(objTrackInfo.TrackCounter.ColorCounter), myLimitMaxColor, blnCanSettingOffToOnEtc)
+                    blnColorSetting = SetLimitSetting(.ColorPrint.IsLimitOn, .ColorPrint.Limit, mySettingValueColor, .ColorPrint.LimitValue, CInt(objTrackInfo.TrackCounter.ColorCounter(New DataObjectV40.Device.UserAuth.Parameter.CUserAndTrack)), myLimitMaxColor, blnCanSettingOffToOnEtc)
                 End If
 
                 If mySettingValueBw > 0 Then
-                    blnBwSetting = SetLimitSetting(.BwPrint.IsLimitOn, .BwPrint.Limit, mySettingValueBw, .BwPrint.LimitValue, CInt(objTrackInfo.TrackCounter.BwCounter), myLimitMaxBw, blnCanSettingOffToOnEtc)
+                    blnBwSetting = SetLimitSetting(.BwPrint.IsLimitOn, .BwPrint.Limit, mySettingValueBw, .BwPrint.LimitValue, CInt(objTrackInfo.TrackCounter.BwCounter(New DataObjectV40.Device.UserAuth.Parameter.CUserAndTrack)), myLimitMaxBw, blnCanSettingOffToOnEtc)
                 End If
 
             End With
@@ -530,8 +530,8 @@ Public Class CResultCounterLimitSetting
             ' Only a Modify flag is reset; other flags stay. Nothing changes when no limit was
             ' written.
             If (blnTotalSetting Or blnColorSetting Or blnBwSetting) Then
-                If (.EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify) Then
-                    .EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Non
+                If (.EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified) Then
+                    .EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
 
             End If
@@ -600,8 +600,8 @@ Public Class CResultCounterLimitSetting
             ' 設定値を変更した場合にはEditFlagをNonとする
             'リスト上で変更されている場合は編集状態にする
             If (blnTotalSetting Or blnColorSetting Or blnBwSetting) Then
-                If (.EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify) Then
-                    .EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Non
+                If (.EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified) Then
+                    .EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             End If
 
@@ -690,15 +690,15 @@ Public Class CResultCounterLimitSetting
                 Exit Sub
             End If
 
-            If (.EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete) Then
+            If (.EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted) Then
                 Exit Sub
             End If
 
             ' Only marks the reset; no counter value is changed here.
             .IsExecuteCounterClear = True
 
-            If (.EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify) Then
-                .EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Non
+            If (.EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified) Then
+                .EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
             End If
 
         End With
@@ -725,14 +725,14 @@ Public Class CResultCounterLimitSetting
                 Exit Sub
             End If
 
-            If (.EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete) Then
+            If (.EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted) Then
                 Exit Sub
             End If
 
             .IsExecuteCounterClear = True
 
-            If (.EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify) Then
-                .EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Non
+            If (.EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified) Then
+                .EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
             End If
 
         End With

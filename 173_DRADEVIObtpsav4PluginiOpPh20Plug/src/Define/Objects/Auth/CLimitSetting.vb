@@ -1,4 +1,3 @@
-Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define.Objects.Defines.Parameter
 
 Namespace Define.Objects.Auth
     ''' <summary>The definition of one output limit: the limit value.</summary>

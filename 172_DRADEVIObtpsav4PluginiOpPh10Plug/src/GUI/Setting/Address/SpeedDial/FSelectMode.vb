@@ -152,6 +152,23 @@ Public Class FSelectMode
         DialogResult = Windows.Forms.DialogResult.Cancel
     End Sub
 
+    ''' <summary>
+    ''' Offers only the send modes the device supports (the speed dial has no send group).
+    ''' </summary>
+    Private Sub ctlSendGroup_SetEnable()
+        With ctlSendMode
+            .EmailEnabled = myParameterInfo.IsSupportEmail(myDeviceInfo)
+            .FtpEnabled = myParameterInfo.IsSupportFtp(myDeviceInfo, "")
+            .SmbEnabled = myParameterInfo.IsSupportSmb(myDeviceInfo, "")
+            .WebDavEnabled = myParameterInfo.IsSupportWebDAV(myDeviceInfo)
+            .FaxEnabled = myParameterInfo.IsSupportFax(myDeviceInfo, "")
+            .BoxEnabled = myParameterInfo.IsSupportBox(myDeviceInfo)
+            .IfaxEnabled = myParameterInfo.IsSupportIfax(myDeviceInfo)
+            .SipFaxEnabled = myParameterInfo.IsSupportSipFax(myDeviceInfo)
+            .IPAddressFaxEnabled = myParameterInfo.IsSupportIPAddressFax(myDeviceInfo)
+        End With
+    End Sub
+
     ''' <summary>送り先区分選択時</summary>
     Private Sub mySendModeChanged(ByVal sendModeType As Device.Common.CEnumDefine.SendModeType)
 

@@ -103,9 +103,9 @@ Public Class UCtlIconListAddress
             ' The edit state wins over the send mode, so a new or deleted entry shows its state
             ' icon whatever its send mode.
             Select Case .EditFlag
-                Case EEditFlag.NoEntry
+                Case EEditFlag.NotRegistered
                     objImageIndx = IMAGE_INDEX_NO_ENTRY
-                Case EEditFlag.Delete
+                Case EEditFlag.Deleted
                     objImageIndx = IMAGE_INDEX_DELETE
                 Case Else
                     Select Case .WhatIsMySendMode()
@@ -121,7 +121,7 @@ Public Class UCtlIconListAddress
                             objImageIndx = IMAGE_INDEX_Box
                         Case SendModeType.Ifax
                             objImageIndx = IMAGE_INDEX_Ifax
-                        Case SendModeType.iFaxAddressEntry
+                        Case SendModeType.Ifax
                             ' Address entries of this mode show the plain no-entry icon; program
                             ' keys use a program-specific one.
                             objImageIndx = IMAGE_INDEX_NO_ENTRY
@@ -155,9 +155,9 @@ Public Class UCtlIconListAddress
 
         With objGroupAbbr
             Select Case .EditFlag
-                Case EEditFlag.NoEntry
+                Case EEditFlag.NotRegistered
                     objImageIndx = IMAGE_INDEX_NO_ENTRY
-                Case EEditFlag.Delete
+                Case EEditFlag.Deleted
                     objImageIndx = IMAGE_INDEX_DELETE
                 Case Else
                     ' Groups get the group scan icon for every other state; their send mode is not
@@ -180,9 +180,9 @@ Public Class UCtlIconListAddress
 
         With objProgramKey
             Select Case .EditFlag
-                Case EEditFlag.NoEntry
+                Case EEditFlag.NotRegistered
                     objImageIndx = IMAGE_INDEX_NO_ENTRY
-                Case EEditFlag.Delete
+                Case EEditFlag.Deleted
                     objImageIndx = IMAGE_INDEX_DELETE
                 Case Else
                     ' Unlike addresses, program keys can also refer to an address or a group,
@@ -200,7 +200,7 @@ Public Class UCtlIconListAddress
                             objImageIndx = IMAGE_INDEX_Box
                         Case SendModeType.Ifax
                             objImageIndx = IMAGE_INDEX_Ifax
-                        Case SendModeType.iFaxAddressEntry
+                        Case SendModeType.Ifax
                             ' Program keys of this mode show the program no-entry icon, not the
                             ' plain one.
                             objImageIndx = IMAGE_INDEX_ProgramNO_ENTRY

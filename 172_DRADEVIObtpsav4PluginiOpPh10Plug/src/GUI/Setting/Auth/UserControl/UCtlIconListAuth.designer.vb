@@ -1,4 +1,4 @@
-Namespace GUI.Setting.Auth.UserControl
+Namespace GUI.Setting.Authentication.UserControl
 
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _

@@ -1,8 +1,6 @@
 Option Strict On
 
 Imports System.Xml.Schema
-Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define.Schema.Info.Parameter
-Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define
 
 Namespace Define.Objects.Defines.Parameter
 

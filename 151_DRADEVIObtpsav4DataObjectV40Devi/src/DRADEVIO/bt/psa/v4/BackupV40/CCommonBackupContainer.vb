@@ -8,5 +8,13 @@ Namespace Global.DRADEVIO.bt.psa.v4.BackupV40
 Public Class CCommonBackupContainer
     Public FileHeader As New CBackupHeader
     Public MfpDataList As New MfpData.MfpInfoList
+
+    ''' <summary>
+    ''' Lets go of the header and the device data once the container has been saved.
+    ''' </summary>
+    Public Sub Dispose()
+        FileHeader = Nothing
+        MfpDataList = Nothing
+    End Sub
 End Class
 End Namespace

@@ -159,6 +159,19 @@ Public Class CDevice
     ''' Returns a deep copy as far as each child's Copy goes. Strings are shared, which is harmless
     ''' because they are immutable.
     ''' </summary>
+    ''' <summary>
+    ''' Lets go of the device data (the three data sets, the administrator information, the
+    ''' versions and the constraints); the object is not used afterwards.
+    ''' </summary>
+    Public Sub Dispose()
+        myDeviceData = Nothing
+        myDeviceDataB01 = Nothing
+        myDeviceDataB02 = Nothing
+        myAdminDeviceInfo = Nothing
+        myDeviceVersionInf = Nothing
+        myConstraintsDataList = Nothing
+    End Sub
+
     Public Function Copy() As CDevice
         Dim myNewClass As New CDevice
 
