@@ -1043,9 +1043,9 @@ Namespace GUI
 
             Else
 
-                ' When admin settings were not loaded, the flag is forced to Error_Correction
-                ' before the edited and error checks below read it.
-                eAdminUpdate = EEditFlag.OnError
+                ' When admin settings were not loaded, the flag is forced to NotRegistered
+                ' (neither edited nor in error) before the edited and error checks below read it.
+                eAdminUpdate = EEditFlag.NotRegistered
 
             End If
             myFDeviceView.SetMenuEnabled()
@@ -1094,9 +1094,9 @@ Namespace GUI
 
             Else
 
-                ' Without loaded admin settings, the flag is forced to Error_Correction, as in
+                ' Without loaded admin settings, the flag is forced to NotRegistered, as in
                 ' UpdateTree.
-                eAdminUpdate = EEditFlag.OnError
+                eAdminUpdate = EEditFlag.NotRegistered
 
             End If
             myFDeviceView.SetMenuEnabled()

@@ -648,7 +648,7 @@ Namespace GUI.MdiChild.AddressSetting
     ''' many as there are empty numbers), paste when the clipboard fits the empty rows below, find
     ''' when the list has rows.
     ''' </summary>
-    Private Sub SetButtonsEnabled()
+    Public Sub SetButtonsEnabled()
       If lstDial.SelectedItems.Count = 0 Then
         SetEnabledEditButton(False)
         SetEnabledDeleteButton(False)

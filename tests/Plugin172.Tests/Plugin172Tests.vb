@@ -1,0 +1,336 @@
+Imports PluginDefine = DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.Main
+
+''' <summary>
+''' Plug-in 172 as the program drives it (042's OpenDevice: the folders and the device's
+''' management info are set, ConfirmAdmin, then GetDeviceInfoForm, whose window loads the device
+''' when it is shown), against the stand-in device (stubs/OpenApiDevice) started in process with
+''' SdkLibV40.Tests' device-v40.xml.
+''' </summary>
+Public Class Plugin172Tests
+    Implements IDisposable
+
+    Private Const Password As String = "12345678"
+    Private Const CryptoKey As String = "plugin172-tests"
+    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "Plugin172Tests" & Guid.NewGuid().ToString("N"))
+    Private m_Device As OpenApiDevice.DeviceServer
+    Private ReadOnly m_Views As New List(Of Form)
+
+    Public Sub New()
+        Directory.CreateDirectory(m_Folder)
+        ' The security level of the V4.0 data is None or High; device-v40.xml says Normal.
+        Dim data As New Xml.XmlDocument
+        data.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device-v40.xml"))
+        data.SelectSingleNode("//Security/SecurityLevel").InnerText = "None"
+        data.Save(Path.Combine(m_Folder, "device.xml"))
+        m_Device = New OpenApiDevice.DeviceServer(Path.Combine(m_Folder, "device.xml"))
+        m_Device.Start(0)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each view As Form In m_Views
+            view.Dispose()
+        Next
+        m_Device.Stop()
+        Directory.Delete(m_Folder, True)
+    End Sub
+
+    ''' <summary>The plug-in set up as the program sets it up for a device it opens.</summary>
+    Private Function NewPlugin(Optional ByVal localFileName As String = Nothing) As CiOpPh10Plugin
+        Dim plugin As New CiOpPh10Plugin With {.DataFolderPath = m_Folder & Path.DirectorySeparatorChar, .LogFolderPath = m_Folder, .HelpFolderPath = m_Folder, .CryptoKey = CryptoKey, .MessageBoxTitle = "Plugin172Tests"}
+        Dim dmi As New CDeviceManagementInfo With {.HostAddress = "127.0.0.1:" & m_Device.Port, .RegisterName = "stand-in"}
+        ' The address book and the users and tracks (Authority) are read, nothing else.
+        For Each func As PluginDefine.CEnumDefine.EFunction In [Enum].GetValues(GetType(PluginDefine.CEnumDefine.EFunction)).Cast(Of PluginDefine.CEnumDefine.EFunction).Distinct()
+            Dim config As New CLoadConfig(func)
+            config.DoLoad = (func = PluginDefine.CEnumDefine.EFunction.AddressBook OrElse func = PluginDefine.CEnumDefine.EFunction.Authority)
+            dmi.LoadConfigList.Add(config)
+        Next
+        If localFileName IsNot Nothing Then
+            dmi.IsLocalFileManagement = True
+            dmi.LocalFileName = localFileName
+        End If
+        plugin.TargetDeviceManagementInfo = dmi
+        Return plugin
+    End Function
+
+    ''' <summary>
+    ''' Opens the device as the program does after the admin check and shows its window, which
+    ''' loads the device; any dialog on the way is answered with its default button. (The password is
+    ''' set in the management info as a successful ConfirmAdmin leaves it.)
+    ''' </summary>
+    Private Function Open(ByVal plugin As CiOpPh10Plugin) As FDeviceView
+        plugin.TargetDeviceManagementInfo.AdminInfo.Password = Password
+        Dim view As FDeviceView = Assert.IsType(Of FDeviceView)(plugin.GetDeviceInfoForm())
+        m_Views.Add(view)
+        Answering(Sub()
+                      view.Show()
+                      Dim until As Date = Date.Now.AddSeconds(30)
+                      Do While view.TargetDevice Is Nothing AndAlso Date.Now < until
+                          Application.DoEvents()
+                      Loop
+                  End Sub, Sub(dialog) TypePassword(dialog))
+        Assert.NotNull(view.TargetDevice)
+        Return view
+    End Function
+
+    ''' <summary>The first load asks for the administrator password, as a user types it.</summary>
+    Private Shared Sub TypePassword(ByVal dialog As Form, Optional ByVal typed As String = Password)
+        For Each name As String In {"txtPassword", "txtPasswordConfirm"}
+            For Each box As Control In dialog.Controls.Find(name, True)
+                box.Text = typed
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action while a timer answers the modal dialog on top (the last one opened): answer(form)
+    ''' fills it in, then its default button is pressed. Returns the names of the dialogs answered.
+    ''' </summary>
+    Private Function Answering(ByVal action As Action, Optional ByVal answer As Action(Of Form) = Nothing) As List(Of String)
+        Dim asked As New List(Of String)
+        Dim pressing As New HashSet(Of Form)
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim form As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not pressing.Contains(f))
+                                   If form IsNot Nothing AndAlso form.AcceptButton IsNot Nothing AndAlso form.Enabled Then
+                                       asked.Add(form.Name)
+                                       If answer IsNot Nothing Then answer(form)
+                                       ' Pressed from the message loop, so that a dialog it opens is answered too.
+                                       form.BeginInvoke(New Action(Sub()
+                                                                       pressing.Add(form)
+                                                                       form.AcceptButton.PerformClick()
+                                                                       pressing.Remove(form)
+                                                                   End Sub))
+                                   End If
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Stop()
+            timer.Dispose()
+        End Try
+        Return asked
+    End Function
+
+    Private Shared Function Registered(ByVal abbrs As CAbbrCollection) As IEnumerable(Of String)
+        Return abbrs.Cast(Of CAbbr).Where(Function(a) a.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(a) a.Name).ToList()
+    End Function
+
+    Private Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
+        Return Assert.IsType(Of T)(Assert.Single(parent.Controls.Find(name, True)))
+    End Function
+
+    ''' <summary>Selects a node of the function tree by its node type and returns the window it shows.</summary>
+    Private Shared Function ShowFunction(ByVal view As FDeviceView, ByVal nodeType As CiOpPh10PluginTypes.FunctionTreeNodeType, ByVal viewName As String) As Form
+        Dim tree As TreeView = Find(Of TreeView)(view, "tvwFunction")
+        tree.SelectedNode = Assert.Single(Flatten(tree.Nodes), Function(n) nodeType.Equals(n.Tag))
+        Application.DoEvents()
+        Return Assert.Single(view.MdiChildren, Function(f) f.GetType().Name = viewName)
+    End Function
+
+    Private Shared Function Flatten(ByVal nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        Return nodes.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(Flatten(n.Nodes)))
+    End Function
+
+    <Fact>
+    Public Sub FirstLoadShowsTheAddressBookUsersAndTracks()
+        Dim view As FDeviceView = Open(NewPlugin())
+
+        Assert.Equal({"Sales", "Support", "Accounts"}, Registered(view.TargetDevice.DeviceData.Address.AbbrCollection))
+        Assert.Equal({"alice", "bob"}, view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Where(Function(u) u.AuthUserSetting.UserType = "User").Select(Function(u) u.AuthUserSetting.UserName))
+        Assert.Contains("Office", view.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Select(Function(t) t.TrackSetting.TrackName))
+
+        Dim abbrView As Form = ShowFunction(view, CiOpPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Assert.Equal({"Sales", "Support", "Accounts"}, Find(Of ListView)(abbrView, "lstDial").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text).Where(Function(t) t <> ""))
+    End Sub
+
+    <Fact>
+    Public Sub WrongAdminPasswordIsRefused()
+        Dim plugin As CiOpPh10Plugin = NewPlugin()
+        Dim confirmed As Boolean = True
+        Answering(Sub() confirmed = plugin.ConfirmAdmin("wrong", Nothing))
+        Assert.False(confirmed)
+        Answering(Sub() confirmed = plugin.ConfirmAdmin(Password, Nothing))
+        Assert.True(confirmed)
+
+        ' The window's first load asks for the password too: a wrong one leaves it closed, empty.
+        Dim view As FDeviceView = Assert.IsType(Of FDeviceView)(plugin.GetDeviceInfoForm())
+        m_Views.Add(view)
+        Dim asked As List(Of String) = Answering(Sub()
+                                                     view.Show()
+                                                     Dim until As Date = Date.Now.AddSeconds(30)
+                                                     Do While view.Visible AndAlso Date.Now < until
+                                                         Application.DoEvents()
+                                                     Loop
+                                                 End Sub, Sub(dialog) TypePassword(dialog, "wrong"))
+        Assert.Contains("AdminPasswordInputView", asked)
+        Assert.False(view.Visible)
+        Assert.Null(view.TargetDevice)
+    End Sub
+
+    <Fact>
+    Public Sub ChangeAdminPasswordAsTheHostCallsItLeavesThePasswordAsItIs()
+        ' The first commit's ChangeAdminPassword answers False without asking the device, for the
+        ' right old password as for a wrong one: the device keeps its password.
+        Dim plugin As CiOpPh10Plugin = NewPlugin()
+        Assert.False(plugin.ChangeAdminPassword(Password, "87654321", Nothing))
+        Assert.False(plugin.ChangeAdminPassword("wrong", "87654321", Nothing))
+        Dim confirmed As Boolean
+        Answering(Sub() confirmed = plugin.ConfirmAdmin(Password, Nothing))
+        Assert.True(confirmed)
+    End Sub
+
+    <Fact>
+    Public Sub EntryEditedInTheWindowAndWrittenIsOnTheDeviceWhenOpenedAgain()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim abbrView As Form = ShowFunction(view, CiOpPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Dim list As ListView = Find(Of ListView)(abbrView, "lstDial")
+        ' The page opens with its first row selected.
+        list.Items(0).Selected = False
+        list.Items(1).Selected = True
+        Assert.Equal({"FSingleEdit"}, Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(),
+                                                Sub(dialog) Find(Of TextBox)(dialog, "txtName").Text = "Service desk"))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"Sales", "Service desk", "Accounts"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
+    End Sub
+
+    ''' <summary>Clicks a menu item of the window (its name is the tail of its text's resource key).</summary>
+    Private Shared Sub ClickMenu(ByVal view As FDeviceView, ByVal name As String)
+        Dim items As Func(Of ToolStripItemCollection, IEnumerable(Of ToolStripMenuItem)) = Nothing
+        items = Function(c) c.OfType(Of ToolStripMenuItem).SelectMany(Function(i) {i}.Concat(items(i.DropDownItems)))
+        Dim item As ToolStripMenuItem = Assert.Single(items(view.MainMenuStrip.Items), Function(i) i.Name = name)
+        Assert.True(item.Enabled, name & " is disabled")
+        item.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub SpeedDialsOfAnOldDeviceAreAddedToTheFreeNumbersAndWritten()
+        ' The old device (stubs/OldDeviceImport): a PI3502 at 127.0.0.1 whose export holds two entries.
+        Dim oldDevices As String = Path.Combine(m_Folder, "old")
+        Directory.CreateDirectory(Path.Combine(oldDevices, "127.0.0.1"))
+        File.WriteAllText(Path.Combine(oldDevices, "127.0.0.1", "login.txt"), "secret")
+        File.WriteAllText(Path.Combine(oldDevices, "127.0.0.1", "PI3502_Abbr.txt"),
+                          String.Join(vbTab, {"1", "", "old@example.com", "Old office", "", "", "", "", "", "", "", "", "", "", "", "1"}) & vbCrLf &
+                          String.Join(vbTab, {"2", "", "desk@example.com", "Old desk", "", "", "", "", "", "", "", "", "", "", "", "1"}) & vbCrLf)
+        Environment.SetEnvironmentVariable("PSA_OLDDEVICE_DIR", oldDevices)
+        Try
+            Dim view As FDeviceView = Open(NewPlugin())
+            Dim abbrView As Form = ShowFunction(view, CiOpPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+            Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_3_3"),
+                                                     Sub(dialog)
+                                                         Select Case dialog.Name
+                                                             Case "frmSelectDevice"
+                                                                 Find(Of RadioButton)(dialog, "rdoInputIp").Checked = True
+                                                                 Find(Of ComboBox)(dialog, "cmbSelectOLDDevice").SelectedItem = "PI3502"
+                                                                 Find(Of TextBox)(dialog, "txtIPAddr").Text = "127.0.0.1"
+                                                             Case "frmInputPassword"
+                                                                 ' A PsaTextBox, whose Text (Shadows) is its inner box's.
+                                                                 CObj(Assert.Single(dialog.Controls.Find("txtPassWord_Acs", True))).Text = "secret"
+                                                             Case "frmSelectABURecord"
+                                                                 For Each item As ListViewItem In Find(Of ListView)(dialog, "lstRecord").Items
+                                                                     item.Selected = True
+                                                                 Next
+                                                                 Find(Of Button)(dialog, "btnSelect").PerformClick()
+                                                         End Select
+                                                     End Sub)
+            Assert.Equal({"frmSelectDevice", "frmInputPassword", "frmSelectABURecord"}, asked)
+            ' The registered entries stay; the old ones fill the first free numbers, shown as added.
+            Assert.Equal({"Sales", "Support", "Accounts", "Old office", "Old desk"}, Find(Of ListView)(abbrView, "lstDial").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text).Where(Function(t) t <> ""))
+            Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+        Finally
+            Environment.SetEnvironmentVariable("PSA_OLDDEVICE_DIR", Nothing)
+        End Try
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"Sales", "Support", "Accounts", "Old office", "Old desk"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
+    End Sub
+
+    <Fact>
+    Public Sub TracksOfAnOldDeviceAreAddedToTheAccountTracks()
+        ' The old device's track export (TERRA's, two heading rows): password, name, print limit.
+        Dim oldDevices As String = Path.Combine(m_Folder, "old")
+        Directory.CreateDirectory(Path.Combine(oldDevices, "127.0.0.1"))
+        File.WriteAllText(Path.Combine(oldDevices, "127.0.0.1", "login.txt"), "secret")
+        File.WriteAllText(Path.Combine(oldDevices, "127.0.0.1", "TERRA_Track.txt"), "h" & vbCrLf & "h" & vbCrLf & "pw1" & vbTab & "Sales team" & vbTab & "100" & vbCrLf)
+        Environment.SetEnvironmentVariable("PSA_OLDDEVICE_DIR", oldDevices)
+        Try
+            Dim view As FDeviceView = Open(NewPlugin())
+            Dim trackView As Form = ShowFunction(view, CiOpPh10PluginTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
+            Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_3_3"),
+                                                     Sub(dialog)
+                                                         Select Case dialog.Name
+                                                             Case "frmSetIP"
+                                                                 CObj(Assert.Single(dialog.Controls.Find("txtIPAddr", True))).Text = "127.0.0.1"
+                                                             Case "frmInputPassword"
+                                                                 CObj(Assert.Single(dialog.Controls.Find("txtPassWord_Acs", True))).Text = "secret"
+                                                             Case "frmSelectTrackRecord"
+                                                                 For Each item As ListViewItem In Find(Of ListView)(dialog, "lstRecord").Items
+                                                                     item.Selected = True
+                                                                 Next
+                                                                 Find(Of Button)(dialog, "btnSelect").PerformClick()
+                                                         End Select
+                                                     End Sub)
+            Assert.Equal({"frmSetIP", "frmInputPassword", "frmSelectTrackRecord"}, asked)
+            Dim added As CTrackInfo = Assert.Single(view.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo), Function(t) t.EditFlag = CEnumDefine.EEditFlag.Appended)
+            Assert.Equal("Sales team", added.TrackSetting.TrackName)
+            Assert.Contains(Find(Of ListView)(trackView, "lstTrack").Items.Cast(Of ListViewItem), Function(i) i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Any(Function(c) c.Text = "Sales team"))
+        Finally
+            Environment.SetEnvironmentVariable("PSA_OLDDEVICE_DIR", Nothing)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AuthRestoreWritesTheAuthSettingsBackToTheDevice()
+        ' Account tracks (the V4.0 name) on a device with a hard disk, which the menu item needs (it then
+        ' keeps user boxes, none here); the track counters a restore writes back are kept apart.
+        m_Device.Stop()
+        Dim data As New Xml.XmlDocument
+        data.Load(Path.Combine(m_Folder, "device.xml"))
+        data.SelectSingleNode("//Option/Hdd/Installed").InnerText = "true"
+        data.SelectSingleNode("//AuthSetting/AuthMode/AuthType").InnerText = "None"
+        data.SelectSingleNode("//AuthSetting/TrackMode/TrackType").InnerText = "AccountPassword"
+        Dim boxes As Xml.XmlElement = data.CreateElement("UserBoxList")
+        boxes.SetAttribute("List", "BoxInfo")
+        boxes.SetAttribute("Key", "BoxID")
+        data.SelectSingleNode("/Device/Items").AppendChild(boxes)
+        data.SelectSingleNode("/Device/Items").AppendChild(data.CreateElement("TrackCounter"))
+        data.Save(Path.Combine(m_Folder, "device.xml"))
+        m_Device = New OpenApiDevice.DeviceServer(Path.Combine(m_Folder, "device.xml"))
+        m_Device.Start(0)
+
+        Dim view As FDeviceView = Open(NewPlugin())
+        ShowFunction(view, CiOpPh10PluginTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
+        Dim results As New List(Of String)
+        ' The wizard: its confirm page (Start), then its result page (Complete).
+        Assert.Equal({"AuthRestoreWizard", "AuthRestoreWizard"}, Answering(Sub() ClickMenu(view, "MenuItem_0_6"),
+                                                                           Sub(dialog) results.AddRange(dialog.Controls.Find("lblResult_No", True).Select(Function(c) c.Text))))
+        Assert.DoesNotContain("Write Error", Assert.Single(results))
+
+        ' The restore deleted the device's tracks and registered the window's again.
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"Office", "Lab"}, reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Where(Function(t) t.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(t) t.TrackSetting.TrackName))
+    End Sub
+
+    <Fact>
+    Public Sub LocalFileSavedAndOpenedAgainGivesTheSameData()
+        Dim plugin As CiOpPh10Plugin = NewPlugin()
+        Dim view As FDeviceView = Open(plugin)
+        Dim exported As String = Path.Combine(m_Folder, "exported.dat")
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, exported, CryptoKey))
+
+        Assert.True(plugin.SaveLocalFile(exported, CryptoKey, Path.Combine(m_Folder, "saved.dat"), CryptoKey))
+        Dim opened As FDeviceView = Open(NewPlugin("saved.dat"))
+        Assert.Equal({"Sales", "Support", "Accounts"}, Registered(opened.TargetDevice.DeviceData.Address.AbbrCollection))
+        Assert.Equal(view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName),
+                     opened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName))
+    End Sub
+
+End Class
