@@ -74,69 +74,13 @@ Public Class Plugin173Tests
                       Do While view.TargetDevice Is Nothing AndAlso Date.Now < until
                           Application.DoEvents()
                       Loop
-                  End Sub, Sub(dialog) TypePassword(dialog))
+                  End Sub, Sub(dialog) TypePassword(dialog, Password))
         Assert.NotNull(view.TargetDevice)
         Return view
     End Function
 
-    ''' <summary>The first load asks for the administrator password, as a user types it.</summary>
-    Private Shared Sub TypePassword(ByVal dialog As Form, Optional ByVal typed As String = Password)
-        For Each name As String In {"txtPassword", "txtPasswordConfirm"}
-            For Each box As Control In dialog.Controls.Find(name, True)
-                box.Text = typed
-            Next
-        Next
-    End Sub
-
-    ''' <summary>
-    ''' Runs the action while a timer answers the modal dialog on top (the last one opened): answer(form)
-    ''' fills it in, then its default button is pressed. Returns the names of the dialogs answered.
-    ''' </summary>
-    Private Function Answering(ByVal action As Action, Optional ByVal answer As Action(Of Form) = Nothing) As List(Of String)
-        Dim asked As New List(Of String)
-        Dim pressing As New HashSet(Of Form)
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   Dim form As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not pressing.Contains(f))
-                                   If form IsNot Nothing AndAlso form.AcceptButton IsNot Nothing AndAlso form.Enabled Then
-                                       asked.Add(form.Name)
-                                       If answer IsNot Nothing Then answer(form)
-                                       ' Pressed from the message loop, so that a dialog it opens is answered too.
-                                       form.BeginInvoke(New Action(Sub()
-                                                                       pressing.Add(form)
-                                                                       form.AcceptButton.PerformClick()
-                                                                       pressing.Remove(form)
-                                                                   End Sub))
-                                   End If
-                               End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Stop()
-            timer.Dispose()
-        End Try
-        Return asked
-    End Function
-
     Private Shared Function Registered(ByVal abbrs As CAbbrCollection) As IEnumerable(Of String)
         Return abbrs.Cast(Of CAbbr).Where(Function(a) a.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(a) a.Name).ToList()
-    End Function
-
-    Private Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
-        Return Assert.IsType(Of T)(Assert.Single(parent.Controls.Find(name, True)))
-    End Function
-
-    ''' <summary>Selects a node of the function tree by its node type and returns the window it shows.</summary>
-    Private Shared Function ShowFunction(ByVal view As FDeviceView, ByVal nodeType As CiOpPh20PluginTypes.FunctionTreeNodeType, ByVal viewName As String) As Form
-        Dim tree As TreeView = Find(Of TreeView)(view, "tvwFunction")
-        tree.SelectedNode = Assert.Single(Flatten(tree.Nodes), Function(n) nodeType.Equals(n.Tag))
-        Application.DoEvents()
-        Return Assert.Single(view.MdiChildren, Function(f) f.GetType().Name = viewName)
-    End Function
-
-    Private Shared Function Flatten(ByVal nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
-        Return nodes.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(Flatten(n.Nodes)))
     End Function
 
     <Fact>
@@ -189,15 +133,6 @@ Public Class Plugin173Tests
 
         Dim reopened As FDeviceView = Open(NewPlugin())
         Assert.Equal({"Sales", "Service desk", "Accounts"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
-    End Sub
-
-    ''' <summary>Clicks a menu item of the window (its name is the tail of its text's resource key).</summary>
-    Private Shared Sub ClickMenu(ByVal view As FDeviceView, ByVal name As String)
-        Dim items As Func(Of ToolStripItemCollection, IEnumerable(Of ToolStripMenuItem)) = Nothing
-        items = Function(c) c.OfType(Of ToolStripMenuItem).SelectMany(Function(i) {i}.Concat(items(i.DropDownItems)))
-        Dim item As ToolStripMenuItem = Assert.Single(items(view.MainMenuStrip.Items), Function(i) i.Name = name)
-        Assert.True(item.Enabled, name & " is disabled")
-        item.PerformClick()
     End Sub
 
     <Fact>

@@ -259,8 +259,8 @@ Namespace GUI
         ''' Check the error whether the AdminSetting is error
         ''' </summary>
         Private Function IsAdminSettingError(ByVal enmEditFlag As Device.Common.CEnumDefine.EEditFlag) As Boolean
-            ' Update_Error and LengthError count as errors. Every other flag, including Insert,
-            ' Update and Delete, does not.
+            ' OnError and OnErrorDuplicate count as errors. Every other flag, including Appended,
+            ' Modified and Deleted, does not.
             Select Case enmEditFlag
                 Case Device.Common.CEnumDefine.EEditFlag.OnError, Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return True
@@ -274,7 +274,7 @@ Namespace GUI
         ''' Check whether the AdminSetting is edited
         ''' </summary>
         Private Function IsAdminSettingEdited(ByVal enmEditFlag As Device.Common.CEnumDefine.EEditFlag) As Boolean
-            ' Insert, Update and Delete count as edits. The two error flags do not, so no single
+            ' Appended, Modified and Deleted count as edits. The two error flags do not, so no single
             ' flag is both edited and in error.
             Select Case enmEditFlag
                 Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Deleted

@@ -165,7 +165,7 @@ Public Class CLocalFileConctol
                 abbr.AbbrNo = index.ToString("D3")
                 abbr.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                ' Clear marks an empty slot. This is the same state WriteToLocalFile gives a
+                ' NotRegistered marks an empty slot. This is the same state WriteToLocalFile gives a
                 ' deleted entry.
                 .AbbrCollection.Add(abbr.Copy)
             Next
@@ -892,8 +892,8 @@ Public Class CLocalFileConctol
 
         'Create UesrBoxId
         For i As Integer = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1
-            ' Box creation has to run before the flag loops further down, which turn Read and Add
-            ' into Modify. Run after them, no entry would still match and no box would be created.
+            ' Box creation has to run before the flag loops further down, which turn Registered and Appended
+            ' into Modified. Run after them, no entry would still match and no box would be created.
             abbr = _Device.DeviceData.Address.AbbrCollection(i)
 
             Select Case abbr.EditFlag
@@ -973,14 +973,14 @@ Public Class CLocalFileConctol
 
                 Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
                 DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
-                    ' Read and Add entries become Modify and get the SMB address conversion.
+                    ' Registered and Appended entries become Modified and get the SMB address conversion.
                     ' Entries with any other flag are not converted.
                     abbr.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                     Utility.CAddressSetting.UpdateSmbData(abbr.SendConfiguration.AddressInfo)
 
                 Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                     ' A deleted address is replaced by a blank entry with the same AbbrNo and a
-                    ' Clear flag instead of being removed. This keeps the collection at one slot
+                    ' NotRegistered flag instead of being removed. This keeps the collection at one slot
                     ' per number, 2000 in a new file.
                     AddAbbr = New DataObjectV40.Device.Address.CAbbr()
 
@@ -1107,7 +1107,7 @@ Public Class CLocalFileConctol
 
         '認証設定項目認証情報項目認証モード
         Utility.CAuthSetting.UpdateSmbData(_Device.DeviceData.Authentication.AuthSetting)
-        ' The auth setting is always marked Modify, whatever flag it had before.
+        ' The auth setting is always marked Modified, whatever flag it had before.
         _Device.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
 
         ' Deleted users are removed rather than blanked. The loop walks backwards so that RemoveAt
@@ -1132,8 +1132,8 @@ Public Class CLocalFileConctol
         Next
 
         ' This runs after renumbering, so each new private box is named with the user's final
-        ' AuthNo. It only sees users still flagged Add, which is why it must come before the loop
-        ' below that turns Add into Modify. No boxes are created when the auth type is server
+        ' AuthNo. It only sees users still flagged Appended, which is why it must come before the loop
+        ' below that turns Appended into Modified. No boxes are created when the auth type is server
         ' based.
         If _UserBoxAutoCreate Then
 
@@ -1156,7 +1156,7 @@ Public Class CLocalFileConctol
 
         End If
 
-        ' Read, Add and Modify all end as Modify. Any other flag is left as it is.
+        ' Registered, Appended and Modified all end as Modified. Any other flag is left as it is.
         For i As Integer = _Device.DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
 
             authUserc = _Device.DeviceData.Authentication.UserCollection.Item(i)

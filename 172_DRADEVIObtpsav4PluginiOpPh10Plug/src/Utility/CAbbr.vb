@@ -96,7 +96,7 @@ Namespace Utility
 
             For Each objAbbr In objAbbrCollection
                 With objAbbr
-                    ' Only registered entries are checked. Failing ones are flagged Error but keep
+                    ' Only registered entries are checked. Failing ones are flagged OnError but keep
                     ' their imported values, so they still show in the list.
                     If .IsEntry Then
                         If Validator(objAbbr, strErrorResource, sUseBoxID, devDate) = False Then
@@ -168,8 +168,8 @@ Namespace Utility
 			intEntryCount = 0
 			intEmptyCount = 0
 			intErrorCount = 0
-			' Only NoEdit, Edit and Decide count as entries. Every other flag, including Error and
-			' NoEntry, ends up in the empty count. Example: 100 rows with 60 in those states give
+			' Only Registered, Modified and Appended count as entries. Every other flag, including OnError and
+			' NotRegistered, ends up in the empty count. Example: 100 rows with 60 in those states give
 			' 60 entries and 40 empty.
 			For Each objAbbr As DataObjectV40.Device.Address.CAbbr In objAbbrCollection
 				Select Case objAbbr.EditFlag
@@ -231,7 +231,7 @@ Namespace Utility
         End Function
 
 		''' <summary>
-		''' Places each v2 source entry into the next NoEntry row at or after intEditStartRow. Rows
+		''' Places each v2 source entry into the next NotRegistered row at or after intEditStartRow. Rows
 		''' already filled are never overwritten and no row is used twice. Returns how many entries
 		''' were placed; entries left over when free rows run out are dropped. Example: start 5,
 		''' free rows 5 and 7, 3 sources gives a return of 2.
@@ -483,7 +483,7 @@ Namespace Utility
                             'if found AbbrNo
                             If intGroupAbbrNo <> -1 Then
                                 .AbbrNoList.RemoveAt(intGroupAbbrNo)
-                                ' A group that was Decide becomes NoEdit once its member list
+                                ' A group that was Appended becomes Registered once its member list
                                 ' changes.
                                 If .EditFlag = Common.CEnumDefine.EEditFlag.Appended Then
                                     .EditFlag = Common.CEnumDefine.EEditFlag.Registered

@@ -33,8 +33,8 @@ Public Class CAddressSetting
                     ' the item keeps.
                     .SetDefault(False)
                     ' Items are matched only by position. The original collection needs at least
-                    ' as many items, in the same order. An error item goes to TempUnregist if the
-                    ' original item was an entry, otherwise to None.
+                    ' as many items, in the same order. An error item goes to Deleted if the
+                    ' original item was an entry, otherwise to NotRegistered.
                     If objAbbrOriginalCollection(i).IsEntry() Then
                         .EditFlag = EEditFlag.Deleted
                     Else
@@ -43,8 +43,8 @@ Public Class CAddressSetting
                 ElseIf .IsEntry Then
                     .SetDefault(False)
                     Select Case .EditFlag
-                        ' A Regist flag goes back to None. Every other flag on an entry item,
-                        ' including None, becomes TempUnregist.
+                        ' An Appended flag goes back to NotRegistered. Every other flag on an entry item,
+                        ' including NotRegistered, becomes Deleted.
                         Case EEditFlag.Appended
                             .EditFlag = EEditFlag.NotRegistered
                         Case Else

@@ -177,7 +177,7 @@ Public Class CAuthServerSetting
     Public Shared Sub AllValidator(ByVal objAuthenticationServerInfoList As CAuthenticationServerInfoList)
 
         ' Only entries where IsEntry() is true are validated. A failing entry is flagged
-        ' Modify|Error, which overwrites what Validator set. Passing entries keep their flags, so
+        ' Modified|Error, which overwrites what Validator set. Passing entries keep their flags, so
         ' an old Error flag is not cleared here.
         Dim intIndex As Integer
         Dim strErrorResource As String = ""

@@ -37,8 +37,8 @@ Namespace Utility
             intEmptyCount = 0
             intErrorCount = 0
             For Each objTempGroupAbbr In objGroupAbbrCollection
-                ' Only none, add and edit count as entries. Any other flag, such as delete or
-                ' noentry, counts as empty.
+                ' Only Registered, Appended and Modified count as entries. Any other flag, such as Deleted or
+                ' NotRegistered, counts as empty.
                 Select Case objTempGroupAbbr.EditFlag
                     Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                         intEntryCount += 1
@@ -87,7 +87,7 @@ Namespace Utility
 
                     If bCheckFlg Then
                         With objTempGroupAbbr
-                            ' A group that still has members is kept and set back to none,
+                            ' A group that still has members is kept and set back to Registered,
                             ' whatever its flag was before.
                             If .AbbrNoList.Count > 0 Then
                                 .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
@@ -97,14 +97,14 @@ Namespace Utility
                                 Dim eOldEditFlag As DataObjectV40.Device.Common.CEnumDefine.EEditFlag = .EditFlag
                                 ' OKボタンを押下した時点でアプリから、データを消しておく。
                                 .SetDefault(False)
-                                ' An entry that was only added in this session becomes noentry.
-                                ' Any other entry becomes delete.
+                                ' An entry that was only added in this session becomes NotRegistered.
+                                ' Any other entry becomes Deleted.
                                 Select Case eOldEditFlag
                                     Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
-                                        ' add・・・未エントリー状態から追加操作によりエントリーされてデータの場合
+                                        ' Appended・・・未エントリー状態から追加操作によりエントリーされてデータの場合
                                         .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                                     Case Else
-                                        ' none・・・エントリー済みのデータの場合
+                                        ' Registered・・・エントリー済みのデータの場合
                                         .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                         'CTS-1509　TSI設定でグループから外した場合　start
@@ -194,7 +194,7 @@ Namespace Utility
                                                    ByVal objProgramKeyCollection As DataObjectV40.Device.Address.CProgramKeyCollection, _
                                                    ByVal objParameterInfo As CParameterInfo) As DialogResult
             ' Asks before changing the send group of a group that program keys point to. It
-            ' returns OK with no prompt when the entry is noentry or the send group is unchanged.
+            ' returns OK with no prompt when the entry is NotRegistered or the send group is unchanged.
             ' It returns No, with nothing changed, when the user declines.
             Dim msg As CMessageBox
             If objEditGroupAbbr.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
@@ -230,8 +230,8 @@ Namespace Utility
         ' グループアドレスの削除
         Public Shared Sub DeleteGroupAbbr(ByVal objGroupAbbr As DataObjectV40.Device.Address.CGroupAbbr, ByVal objProgramKeyCollection As DataObjectV40.Device.Address.CProgramKeyCollection)
 
-            ' none and edit become delete. add, can_add and unknown become noentry. delete and
-            ' noentry stay as they are. Unlike RemoveAbbrData, TSI rows are not touched here.
+            ' Registered and Modified become Deleted. Appended, OnError and OnErrorDuplicate become NotRegistered. Deleted and
+            ' NotRegistered stay as they are. Unlike RemoveAbbrData, TSI rows are not touched here.
             With objGroupAbbr
                 Select Case .EditFlag
                     Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified

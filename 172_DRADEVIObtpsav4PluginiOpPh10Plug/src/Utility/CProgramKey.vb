@@ -170,8 +170,8 @@ Namespace Utility
             For Each objProgramKey As DataObjectV40.Device.Address.CProgramKey In objProgramKeyCollection
                 With objProgramKey
                     ' Only entries are validated, and the send-type checks are off. A failure
-                    ' marks the key CanNotEdit. Keys that pass keep their current flag, so an
-                    ' earlier CanNotEdit is not cleared here. strErrorResource is reused, but
+                    ' marks the key OnError. Keys that pass keep their current flag, so an
+                    ' earlier OnError is not cleared here. strErrorResource is reused, but
                     ' Validator clears it on every call.
                     If .IsEntry AndAlso Not Validator(objProgramKey, strErrorResource, sUseBoxID, False, devDate) Then
                         .EditFlag = EEditFlag.OnError
@@ -204,9 +204,9 @@ Namespace Utility
             intEmptyCount = 0
             intErrorCount = 0
 
-            ' Only Add, Update and Import count as entries. Every other flag, including
-            ' CanNotEdit, Cancel and Delete, falls into the empty count. For example, 100 slots
-            ' with 3 Add, 2 Update and 1 CanNotEdit give 5 entries and 95 empty.
+            ' Only Appended and Modified count as entries (an imported key is Appended too). Every other flag, including
+            ' OnError, NotRegistered and Deleted, falls into the empty count. For example, 100 slots
+            ' with 3 Appended, 2 Modified and 1 OnError give 5 entries and 95 empty.
             For Each objProgramKey As DataObjectV40.Device.Address.CProgramKey In objProgramKeyCollection
                 With objProgramKey
                     Select Case .EditFlag
@@ -311,8 +311,8 @@ Namespace Utility
                     ' Abbr mode whose AbbrNo is empty or not numeric.
                     If .WhatIsMySendMode() = SendModeType.Abbr AndAlso CInt(.SendConfiguration.AddressInfo.AbbrNo) = CInt(strAbbrNo) Then
                         ' The flag is captured first so the choice below rests on the state before
-                        ' the reset. A key that was Update exists on the device and becomes
-                        ' Delete. Every other flag, CanNotEdit included, becomes Cancel, unlike in
+                        ' the reset. A key that was Modified exists on the device and becomes
+                        ' Deleted. Every other flag, OnError included, becomes NotRegistered, unlike in
                         ' DeleteProgramKey.
                         Dim oldEditFlag As EEditFlag = .EditFlag
                         .SetDefault(False)
@@ -364,7 +364,7 @@ JumpOut:
                     ' Same integer comparison as for Abbr: "007" matches "7", and an empty or
                     ' non-numeric GroupAbbrNo on a GroupAbbr key makes CInt throw.
                     If .WhatIsMySendMode() = SendModeType.GroupAbbr AndAlso CInt(.SendConfiguration.AddressInfo.GroupAbbrNo) = CInt(strGroupAbbrNo) Then
-                        ' An Update key becomes Delete; every other flag becomes Cancel. The flag
+                        ' A Modified key becomes Deleted; every other flag becomes NotRegistered. The flag
                         ' is read before SetDefault resets the key.
                         Dim oldEditFlag As EEditFlag = .EditFlag
                         .SetDefault(False)
@@ -1708,9 +1708,9 @@ JumpOut:
         ''' <remarks>Data</remarks>
         Public Shared Sub DeleteProgramKey(ByVal objProgramKey As DataObjectV40.Device.Address.CProgramKey)
             With objProgramKey
-                ' Keys only added or imported become Cancel. Keys marked Update, CanNotEdit or
-                ' CanNotEditCancel become Delete. Any other flag, such as an existing Cancel or
-                ' Delete, is left as it is.
+                ' Keys only added or imported become NotRegistered. Keys marked Modified, OnError or
+                ' OnErrorDuplicate become Deleted. Any other flag, such as an existing NotRegistered or
+                ' Deleted, is left as it is.
                 Select Case .EditFlag
                     Case EEditFlag.Appended, EEditFlag.Appended
                         .EditFlag = EEditFlag.NotRegistered

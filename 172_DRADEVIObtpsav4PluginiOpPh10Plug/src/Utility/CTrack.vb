@@ -95,8 +95,8 @@ Public Class CTrack
     Public Shared Sub ImportDataValidator(ByVal objAuthSetting As Device.UserAuth.CAuthSetting, _
                                           ByVal objSecurity As Device.AdminSetting.Permanent.CSecurity, _
                                           ByVal objTrackCollection As Device.UserAuth.CTrackInfoCollection)
-        ' Only entries flagged Add are checked. The Boolean result is discarded, so a failure
-        ' shows only through the EditFlag that Validator sets (Invalid or Duplicate).
+        ' Only entries flagged Appended are checked. The Boolean result is discarded, so a failure
+        ' shows only through the EditFlag that Validator sets (NotRegistered or OnErrorDuplicate).
         Dim strErrorResource As String = ""
         Dim index As Integer = 0
         '状態チェック
@@ -110,15 +110,15 @@ Public Class CTrack
                     '項目のチェック
                     Validator(objAuthSetting, objSecurity, objTrackInfo, index, objTrackCollection, strErrorResource)
             End Select
-            ' Advanced for every entry, not just Add ones, so index stays equal to the entry's
+            ' Advanced for every entry, not just Appended ones, so index stays equal to the entry's
             ' position and IsDuplicate skips the right one.
             index += 1
         Next
     End Sub
     ''' <summary>
-    ''' Validates every entry not flagged Delete and then sets its EditFlag again. An entry past the
-    ''' end of the original collection becomes Add. Any other entry is compared with the original at
-    ''' the same index and becomes NoModify or Modify. This relies on both collections keeping the
+    ''' Validates every entry not flagged Deleted and then sets its EditFlag again. An entry past the
+    ''' end of the original collection becomes Appended. Any other entry is compared with the original at
+    ''' the same index and becomes Registered or Modified. This relies on both collections keeping the
     ''' same positions. When validation fails, the flag Validator set stays.
     ''' </summary>
     Public Shared Sub AllValidator(ByVal objAuthSetting As Device.UserAuth.CAuthSetting, _
@@ -131,7 +131,7 @@ Public Class CTrack
             For intIndex = 0 To .Count - 1
                 'データ（上限）がnothingの場合はデータを再セット
                 If Not .Item(intIndex) Is Nothing Then
-                    ' Runs before the Delete check, so limits of deleted entries are reset as
+                    ' Runs before the Deleted check, so limits of deleted entries are reset as
                     ' well.
                     InitLimitValue(.Item(intIndex).TrackSetting)
                 End If
@@ -140,7 +140,7 @@ Public Class CTrack
                     Case EEditFlag.Deleted    '削除項目の場合　Validationを通さない
                     Case Else
                         If Validator(objAuthSetting, objSecurity, .Item(intIndex), intIndex, objTrackCollection, strErrorResource) = True Then
-                            ' With 3 original entries, indexes 3 and above are new and become Add.
+                            ' With 3 original entries, indexes 3 and above are new and become Appended.
                             If intIndex > objOriginalTrackCollection.Count - 1 Then
                                 .Item(intIndex).EditFlag = EEditFlag.Appended
                             Else
@@ -278,7 +278,7 @@ Public Class CTrack
     Public Overloads Shared Function AuthTrack(ByVal objFromData As v2.DataObject.Device.UserAuth.CTrackInfoCollection, _
                                     ByVal objToData As Device.UserAuth.CTrackInfoCollection, _
                                     ByVal blnDoEnableInit As Boolean) As Integer
-        ' Builds new entries converted from the v2 data, each flagged Add. The return value always
+        ' Builds new entries converted from the v2 data, each flagged Appended. The return value always
         ' equals objFromData.Count.
         Dim intCount As Integer = 0
         For index As Integer = 0 To objFromData.Count - 1

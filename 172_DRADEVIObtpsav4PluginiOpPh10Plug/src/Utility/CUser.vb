@@ -159,7 +159,7 @@ Namespace Utility
                 ' ユーザー名重複チェック　「スキャン to USB」「スキャン to Box」のみしか対象にならないため、
                 ' 他のファンクションではチェックしないこと。
                 If intIdx > -1 Then
-                    ' A duplicate name marks the entry DuplicateData rather than ErrorData.
+                    ' A duplicate name marks the entry OnErrorDuplicate rather than OnError.
                     objUserInfo.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     strErrorResource = "ValidateError_UserNameDuplicated"
                     Return (False)
@@ -277,7 +277,7 @@ Namespace Utility
           ByVal objTrackCollection As DataObjectV40.Device.UserAuth.CTrackInfoCollection, _
           ByVal blnDoTrackSetting As Boolean, _
           ByVal objDeviceInfo As DataObjectV40.Device.AdminSetting.Permanent.CAuthDeviceSetting)
-            ' Only entries flagged InsertData are validated; the others keep their flags. Each
+            ' Only entries flagged Appended are validated; the others keep their flags. Each
             ' call's error resource is discarded, so results show only through the flags Validator
             ' sets.
             Dim strErrorResource As String = ""
@@ -366,8 +366,8 @@ Namespace Utility
                         If Validator(.Item(i), objSecurity, objAuthSetting, i, objUserCollection, _
                            objTrackCollection, blnDoTrackSetting, strErrorResource, objDeviceInfo) = True Then
                             ' A position beyond the original count means a new entry: with 5
-                            ' originals, index 5 becomes InsertData. An equal entry at the same
-                            ' index becomes Normal, and anything else becomes UpdateData. Entries
+                            ' originals, index 5 becomes Appended. An equal entry at the same
+                            ' index becomes Registered, and anything else becomes Modified. Entries
                             ' that fail keep whatever flag Validator left.
                             If i > objOriginalUserCollection.Count - 1 Then
                                 .Item(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -566,7 +566,7 @@ Namespace Utility
             With objFromData
 
                 Dim intCount As Integer = 0
-                ' Each copied user is flagged InsertData, the flag ImportDataValidator selects for
+                ' Each copied user is flagged Appended, the flag ImportDataValidator selects for
                 ' validation.
                 For intCount = 0 To .Count - 1
                     '変更区分を追加状態にする

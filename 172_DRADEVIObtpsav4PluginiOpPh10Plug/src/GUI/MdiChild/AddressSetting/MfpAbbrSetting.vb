@@ -482,7 +482,7 @@ Namespace GUI.MdiChild.AddressSetting
           '共通処理
           i = Me.GetOriginalInfo(abbrIndex).EditFlag
           ' Edit flag rule: if the data equals the DeviceDataB02 copy, the original flag is
-          ' restored. Otherwise Invalid becomes Add and Valid becomes Modify, and any other flag
+          ' restored. Otherwise NotRegistered becomes Appended and Registered becomes Modified, and any other flag
           ' is kept.
           If .Equals(Me.GetOriginalInfo(abbrIndex)) Then
             .EditFlag = i
@@ -1044,8 +1044,8 @@ Namespace GUI.MdiChild.AddressSetting
 
             objAbbr = Me.GetAbbr(Convert.ToInt32(LvItem.Tag))
 
-            ' Edit flag after delete: Add and Invalid become Delete; Modify, Modify_Unsupport and
-            ' Invalid3 become Valid; any other flag is kept.
+            ' Edit flag after delete: Appended and NotRegistered become Deleted; Modified, OnError and
+            ' OnErrorDuplicate become Registered; any other flag is kept.
             With objAbbr
 
               ' 編集フラグの設定
@@ -1187,7 +1187,7 @@ Namespace GUI.MdiChild.AddressSetting
       intCommonType = m_ParameterInfo.FDeviceView.ClipBoardDeviceType
 
       ' Each clipboard item goes to the next empty row at or after the current position. Occupied
-      ' rows and rows flagged Delete are skipped. For example, with row 5 selected, rows 5 and 7
+      ' rows and rows flagged Deleted are skipped. For example, with row 5 selected, rows 5 and 7
       ' empty and row 6 in use, the first item lands on 5 and the second on 7.
       For iPasteIndex = 0 To objPasteAbbrs.Count - 1
 
@@ -1209,7 +1209,7 @@ Namespace GUI.MdiChild.AddressSetting
 
           With .Item(objAbbrCollectionIndex)
 
-            ' Always Modify after a paste. It becomes Modify_Unsupport below if the destination
+            ' Always Modified after a paste. It becomes OnError below if the destination
             ' check fails.
             .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
             .AbbrNo = tempIconNo
@@ -1540,7 +1540,7 @@ Namespace GUI.MdiChild.AddressSetting
 
           'フラグを付ける
           If Me.GetAbbr(intChangeNo).EditFlag <> DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified Then
-            ' The old slot keeps its content flagged Delete unless it was Modify, in which case it
+            ' The old slot keeps its content flagged Deleted unless it was Modified, in which case it
             ' is reset to defaults.
             Me.GetAbbr(intChangeNo).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
           ElseIf Me.GetAbbr(intChangeNo).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified Then
@@ -1689,7 +1689,7 @@ Namespace GUI.MdiChild.AddressSetting
             Next
 
             If blnFoundFlg = True Then
-              ' Groups holding the renumbered entry are flagged Add, not Modify.
+              ' Groups holding the renumbered entry are flagged Appended, not Modified.
               .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
               ' プログラムキーが連動している場合もプログラムキーの短縮Noを設定する必要があるためここで判断します。あるようならプログラムキーを変更します。
               If CProgramKey.IsFoundLinkGroupAbbrData(m_DeviceInfo.DeviceData.Address.ProgramKeyCollection, .GroupAbbrNo) = True Then

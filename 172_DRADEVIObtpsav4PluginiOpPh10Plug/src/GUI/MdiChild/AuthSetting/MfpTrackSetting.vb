@@ -1192,9 +1192,9 @@ Public Class MfpTrackSetting
                                     ' keep their edit flag.
                                     objOrg = Me.m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(objUserInfo.AuthUserSetting.AuthNo)).Copy
 
-                                    ' A NoChenge user becomes Update only when clearing the track
-                                    ' made it differ from the original. An Update user returns to
-                                    ' NoChenge when it now matches. Other flags are left as they
+                                    ' A Registered user becomes Modified only when clearing the track
+                                    ' made it differ from the original. A Modified user returns to
+                                    ' Registered when it now matches. Other flags are left as they
                                     ' are.
                                     If objUserInfo.EditFlag = EEditFlag.Registered Then
                                         If objOrg Is Nothing Then

@@ -579,8 +579,8 @@ Public Class MfpUserSetting
                                  objAuthNo, _
                                  m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting) = False Then
 
-                    ' A failed validation gives Validator, which takes the place of Append,
-                    ' AllEdited or Edited.
+                    ' A failed validation gives OnError, which takes the place of Appended,
+                    ' Registered or Modified.
                     objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.OnError
 
                 Else
@@ -593,7 +593,7 @@ Public Class MfpUserSetting
 
                     ElseIf objUserInfo.Equals(Me.GetOriginalInfo(intLstItemIndex)) Then
                         ' The user matches its original, so this bulk edit left it unchanged.
-                        ' AllEdited is the flag set in that case.
+                        ' Registered is the flag set in that case.
                         objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
 
                         'それ以外
@@ -746,7 +746,7 @@ Public Class MfpUserSetting
 
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
 
-                ' A row past the end of the originals is new in this session and stays Append even
+                ' A row past the end of the originals is new in this session and stays Appended even
                 ' after editing.
                 If intSelectedListViewItemIndex + 1 > Me.GetOriginalCollection.Count Then
 
@@ -1028,7 +1028,7 @@ Public Class MfpUserSetting
 
         SetEnabledSetDispItemButton(True)
         ' Checked last so it overrides the Copy state set above. Any selected row flagged
-        ' Validator or ValidatorError blocks Copy.
+        ' OnError or OnErrorDuplicate blocks Copy.
         If isSelectedErrorData() Then
             SetEnabledCopyButton(False)
         End If
@@ -1589,7 +1589,7 @@ Public Class MfpUserSetting
                     strAuthNoTmp, _
                     m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting) = False Then
 
-                    ' A pasted user that fails validation is still kept, flagged Validator.
+                    ' A pasted user that fails validation is still kept, flagged OnError.
                     ' isSelectedErrorData then keeps Copy disabled for it.
                     .Item(intObjectIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.OnError
                 End If
@@ -1783,7 +1783,7 @@ Public Class MfpUserSetting
                         objUserInfo.UserAuthData.AuthData = strCardID
                         objUserInfo.UserAuthData.DeviceAuthMethod = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod
                         objUserInfo.UserAuthData.CardType = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.CardAuthSetting.CardType
-                        ' The user is flagged Edited only when it now differs from its original.
+                        ' The user is flagged Modified only when it now differs from its original.
                         If (Me.GetOriginalInfo(Me.GetObjectIndex(lvi)).Equals(objUserInfo)) = False Then
                             objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                         End If

@@ -527,7 +527,7 @@ Public Class CResultCounterLimitSetting
 
             End With
 
-            ' Only a Modify flag is reset; other flags stay. Nothing changes when no limit was
+            ' Only a Modified flag is reset; other flags stay. Nothing changes when no limit was
             ' written.
             If (blnTotalSetting Or blnColorSetting Or blnBwSetting) Then
                 If (.EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified) Then
@@ -684,7 +684,7 @@ Public Class CResultCounterLimitSetting
     Public Sub UpdateCounterClearSettingTrack(ByVal objTrackInfo As CTrackInfo)
         With objTrackInfo
 
-            ' Non-entries and records marked Delete are skipped, so deleted records never get a
+            ' Non-entries and records marked Deleted are skipped, so deleted records never get a
             ' counter reset.
             If Not (.IsEntry()) Then
                 Exit Sub
@@ -717,8 +717,8 @@ Public Class CResultCounterLimitSetting
     ''' </remarks>
     Public Sub UpdateCounterClearSettingUser(ByVal objUserInfo As CUserInfo)
 
-        ' Same steps as the track version: non-entries and Delete-flagged records are skipped, and
-        ' Modify becomes Non.
+        ' Same steps as the track version: non-entries and Deleted-flagged records are skipped, and
+        ' Modified becomes Registered.
         With objUserInfo
 
             If Not (.IsEntry()) Then
