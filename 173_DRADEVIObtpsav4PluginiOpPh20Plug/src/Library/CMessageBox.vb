@@ -462,7 +462,7 @@ Namespace Library
         ''' dialog was closed.
         ''' </summary>
         Private Sub ShowMessageBoxWarning()
-            Dim oFMsgBox As New DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Common.FMsgBoxWithLog(myMessageBoxTitle, myMessage, myLogFileName)
+            Dim oFMsgBox As New GUI.Common.FMsgBoxWithLog(myMessageBoxTitle, myMessage, myLogFileName)
             oFMsgBox.ShowDialog(myParent)
             myDialogResult = DialogResult.OK
 
