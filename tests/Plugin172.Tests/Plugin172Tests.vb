@@ -255,6 +255,27 @@ Public Class Plugin172Tests
     End Sub
 
     <Fact>
+    Public Sub BulkCopySourceTaskGivesTheAddressBookInTheOlderFormats()
+        ' As function plug-in 119 runs it for the source device: the V4.0 data and V3.2, V3.1,
+        ' V3.0, V2.3 and V2.0 made from it; the copy writes from the V2.0 device.
+        Dim plugin As CiOpPh10Plugin = NewPlugin()
+        plugin.TargetDeviceManagementInfo.AdminInfo.Password = Password
+        Dim task As PluginDefine.IExecutableTask = plugin.GetBulkCopySourceDeviceLoadTask("bulkcopy.log")
+        ' The wizard hands the task its window and has the address book read from the device, nothing else.
+        Dim wizardWindow As New Form
+        m_Views.Add(wizardWindow)
+        task.Parent = wizardWindow
+        For Each config As CLoadConfig In task.DeviceManagementInfo.LoadConfigList
+            config.DoLoad = (config.FunctionKind = PluginDefine.CEnumDefine.EFunction.Address)
+            config.LoadOption = PluginDefine.CEnumDefine.ELoadOption.LoadFromDevice
+        Next
+        Answering(Sub() task.Execute())
+        Assert.True(task.ExecuteResult, task.ErrorCode.ToString())
+        Assert.Equal(6, task.DeviceDataList.Length)
+        Assert.Equal({"Sales", "Support", "Accounts"}, task.Device.DeviceDataB02.Address.AbbrCollection.Cast(Of DRADEVIO.bt.psa.v2.DataObject.Device.Address.CAbbr).Where(Function(a) a.IsEntry).Select(Function(a) a.Name))
+    End Sub
+
+    <Fact>
     Public Sub LocalFileSavedAndOpenedAgainGivesTheSameData()
         Dim plugin As CiOpPh10Plugin = NewPlugin()
         Dim view As FDeviceView = Open(plugin)
