@@ -329,23 +329,23 @@ Namespace GUI
                     Return myEditModeString(0)
                 Case CEnumDefine.EEditFlag.Modified
                     '編集中のラベルの出力
-                    Return myEditModeString(1)
+                    Return myEditModeString(2)
                 Case CEnumDefine.EEditFlag.Deleted
                     '削除のラベルの出力
-                    Return myEditModeString(2)
-                ' An unedited item shows an empty label rather than an entry from
+                    Return myEditModeString(1)
+                ' An empty number shows an empty label rather than an entry from
                 ' myEditModeString.
-                Case CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
                     '初期状態のラベルの出力
                     Return ""
-                Case CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.Registered
                     Return myEditModeString(4)
                 Case CEnumDefine.EEditFlag.OnError
                     Return myEditModeString(5)
                 Case CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return myEditModeString(6)
                 ' Any flag not listed above falls through to the empty string below, the same as
-                ' NoEditFlag.
+                ' NotRegistered.
                 Case Else
             End Select
             Return ""
