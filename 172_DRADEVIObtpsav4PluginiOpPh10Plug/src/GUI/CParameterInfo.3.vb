@@ -329,10 +329,10 @@ Namespace GUI
                     Return myEditModeString(0)
                 Case CEnumDefine.EEditFlag.Modified
                     '編集中のラベルの出力
-                    Return myEditModeString(2)
+                    Return myEditModeString(1)
                 Case CEnumDefine.EEditFlag.Deleted
                     '削除のラベルの出力
-                    Return myEditModeString(1)
+                    Return myEditModeString(2)
                 ' An empty number shows an empty label rather than an entry from
                 ' myEditModeString.
                 Case CEnumDefine.EEditFlag.NotRegistered
