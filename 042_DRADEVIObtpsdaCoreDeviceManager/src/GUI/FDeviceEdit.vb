@@ -16,7 +16,8 @@ Namespace GUI
             Public Plugin As AbstractDevicePlugin
             Public Key As CDeviceKey
             Public Overrides Function ToString() As String
-                Return Key.DisplayName
+                ' Plugins may offer the same model (172 and 173 hold the same twelve): the plugin tells them apart.
+                Return Key.DisplayName & " (" & Plugin.GetType().Name & ")"
             End Function
         End Class
 
