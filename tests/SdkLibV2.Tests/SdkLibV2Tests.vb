@@ -37,11 +37,10 @@ Public Class SdkLibV2Tests
         dmi.HostAddress = "127.0.0.1:" & m_Device.Port
         dmi.RegisterName = "stand-in"
         dmi.AdminInfo.Password = password
-        ' The address book and the users (Authentication) are read from the device, nothing else;
-        ' the write sequence asks for the address book under ScanTo宛先設定.
+        ' The address book and the users (Authentication) are read from the device, nothing else.
         For Each func As PluginDefine.CEnumDefine.EFunction In [Enum].GetValues(GetType(PluginDefine.CEnumDefine.EFunction)).Cast(Of PluginDefine.CEnumDefine.EFunction).Distinct()
             Dim config As New CLoadConfig(func)
-            config.DoLoad = (func = PluginDefine.CEnumDefine.EFunction.Address OrElse func = PluginDefine.CEnumDefine.EFunction.Authentication OrElse func = PluginDefine.CEnumDefine.EFunction.ScanTo宛先設定)
+            config.DoLoad = (func = PluginDefine.CEnumDefine.EFunction.Address OrElse func = PluginDefine.CEnumDefine.EFunction.Authentication)
             dmi.LoadConfigList.Add(config)
         Next
         Return dmi

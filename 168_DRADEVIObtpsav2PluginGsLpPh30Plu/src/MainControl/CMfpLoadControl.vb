@@ -186,7 +186,7 @@ Namespace MainControl
             For Each addressDataAbbr As Device.Address.CAbbr In m_Device.DeviceData.Address.AbbrCollection
                 With addressDataAbbr
                     If Not .Name = "" Then
-                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.NONE
+                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                     End If
                 End With
             Next
@@ -194,7 +194,7 @@ Namespace MainControl
             For Each addressDataGroupAbbr As Device.Address.CGroupAbbr In m_Device.DeviceData.Address.GroupAbbrCollection
                 With addressDataGroupAbbr
                     If Not .Name = "" Then
-                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.NONE
+                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                     End If
                 End With
             Next
@@ -202,7 +202,7 @@ Namespace MainControl
             For Each addressDataProgramKey As Device.Address.CProgramKey In m_Device.DeviceData.Address.ProgramKeyCollection
                 With addressDataProgramKey
                     If Not .Name = "" Then
-                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.NONE
+                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                     End If
                 End With
             Next
@@ -210,7 +210,7 @@ Namespace MainControl
             For Each authinfo As Device.UserAuth.CTrackInfo In m_Device.DeviceData.Authentication.TrackCollection
                 With authinfo
                     If Not .TrackSetting.TrackName = "" Then
-                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.NONE
+                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                     End If
                 End With
             Next
@@ -218,7 +218,7 @@ Namespace MainControl
             For Each authUser As Device.UserAuth.CUserInfo In m_Device.DeviceData.Authentication.UserCollection
                 With authUser
                     If Not .AuthUserSetting.UserName = "" Then
-                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.NONE
+                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                     End If
                 End With
             Next
@@ -226,6 +226,18 @@ Namespace MainControl
         End Sub
 
 #Region " デバイス情報読込処理 "
+
+        ''' <summary>
+        ''' 読込処理: from the local file for a locally managed device, else from the MFP.
+        ''' </summary>
+        Private Function executeLoad() As Boolean
+            If m_DeviceManagementInfo.IsLocalFileManagement Then
+                loadLocalMfpInfo()
+            Else
+                loadMfpInfo()
+            End If
+            Return m_LoadResult
+        End Function
 
         ''' <summary>
         ''' MFP読込処理
@@ -260,7 +272,7 @@ Namespace MainControl
                     If (Not m_Reload) Then
                         Select Case m_LastError
                             Case SdkLibV23.ComSequence.CSdkSequence.ESDKLIBERROR.NO_ERROR, _
-                                 SdkLibV23.ComSequence.CSdkSequence.ESDKLIBERROR.ERROR_USER_CANCEL
+                                 SdkLibV23.ComSequence.CSdkSequence.ESDKLIBERROR.USER_CANCEL
 
                             Case Else
                                 Dim mb As New Library.CMessageBox(m_Phase3Plugin.MessageBoxTitle)

@@ -87,6 +87,18 @@ Namespace MainControl
 
 #Region " デバイス情報書込処理 "
         ''' <summary>
+        ''' 書込処理: into the local file for a locally managed device, else to the MFP.
+        ''' </summary>
+        Private Function executeWrite() As Boolean
+            If m_DeviceManagementInfo.IsLocalFileManagement Then
+                writeMfpToFile()
+            Else
+                writeMfpInfo()
+            End If
+            Return m_LoadResult
+        End Function
+
+        ''' <summary>
         ''' ローカルファイル書込処理
         ''' </summary>
         Private Sub writeMfpToFile()
@@ -133,7 +145,7 @@ Namespace MainControl
             ' left alone, and the program key loop follows the same rule.
             For Index As Integer = 0 To targetData.Address.AbbrCollection.Count - 1
                 Select Case targetData.Address.AbbrCollection(Index).EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.NEW_DATA, Device.Common.CEnumDefine.EEditFlag.CHANGE
+                    Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Modified
                         Utility.CAddressSetting.UpdateSmbData(targetData.Address.AbbrCollection(Index).SendConfiguration.AddressInfo)
                     Case Else
                         'なにもしない
@@ -143,7 +155,7 @@ Namespace MainControl
 
             For Index As Integer = 0 To targetData.Address.ProgramKeyCollection.Count - 1
                 Select Case targetData.Address.ProgramKeyCollection(Index).EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.NEW_DATA, Device.Common.CEnumDefine.EEditFlag.CHANGE
+                    Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Modified
                         CAddressSetting.UpdateSmbData(targetData.Address.ProgramKeyCollection(Index).SendConfiguration.AddressInfo)
                     Case Else
                         'なにもしない
@@ -152,7 +164,7 @@ Namespace MainControl
 
             ' The authentication setting is updated only on CHANGE; NEW_DATA does not trigger it
             ' here.
-            If targetData.Authentication.AuthSetting.EditFlag = Device.Common.CEnumDefine.EEditFlag.CHANGE Then
+            If targetData.Authentication.AuthSetting.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified Then
                 CAuthSetting.UpdateSmbData(targetData.Authentication.AuthSetting)
             End If
 
@@ -170,7 +182,7 @@ Namespace MainControl
 
                 For Index As Integer = 0 To targetData.Authentication.UserCollection.Count - 1
                     Select Case targetData.Authentication.UserCollection(Index).EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.NEW_DATA, Device.Common.CEnumDefine.EEditFlag.CHANGE
+                        Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Black-and-white and color printing are switched on for every new or
                             ' changed user and track, overwriting whatever was edited.
                             targetData.Authentication.UserCollection(Index).AuthUserSetting.BwPrint.IsPrint = True
@@ -180,7 +192,7 @@ Namespace MainControl
 
                 For Index As Integer = 0 To targetData.Authentication.TrackCollection.Count - 1
                     Select Case targetData.Authentication.TrackCollection(Index).EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.NEW_DATA, Device.Common.CEnumDefine.EEditFlag.CHANGE
+                        Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Modified
                             targetData.Authentication.TrackCollection(Index).TrackSetting.BwPrint.IsPrint = True
                             targetData.Authentication.TrackCollection(Index).TrackSetting.ColorPrint.IsPrint = True
                     End Select

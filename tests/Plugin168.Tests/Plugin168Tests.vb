@@ -1,0 +1,141 @@
+Imports PluginDefine = DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+Imports DRADEVIO.bt.psa.v2.DataObjectV23.Device.Address
+Imports DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common
+Imports DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth
+Imports DRADEVIO.bt.psa.v2.Plugin.GsLpPh30Plugin
+Imports DRADEVIO.bt.psa.v2.Plugin.GsLpPh30Plugin.GUI.Main
+
+''' <summary>
+''' Plug-in 168 as the program drives it (042's OpenDevice: the folders and the device's
+''' management info are set, ConfirmAdmin, then GetDeviceInfoForm, whose window loads the device
+''' when it is shown), against the stand-in device (stubs/OpenApiDevice) started in process with
+''' SdkLibV2.Tests' device-v23.xml.
+''' </summary>
+Public Class Plugin168Tests
+    Implements IDisposable
+
+    Private Const Password As String = "12345678"
+    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "Plugin168Tests" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly m_Devices As New List(Of OpenApiDevice.DeviceServer)
+    Private ReadOnly m_Views As New List(Of Form)
+
+    Public Sub New()
+        Directory.CreateDirectory(m_Folder)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each view As Form In m_Views
+            view.Dispose()
+        Next
+        For Each device As OpenApiDevice.DeviceServer In m_Devices
+            device.Stop()
+        Next
+        Directory.Delete(m_Folder, True)
+    End Sub
+
+    ''' <summary>A stand-in device on a free port, from a copy of device-v23.xml.</summary>
+    Private Function StartDevice() As OpenApiDevice.DeviceServer
+        Dim file As String = Path.Combine(m_Folder, "device" & m_Devices.Count & ".xml")
+        IO.File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device-v23.xml"), file)
+        Dim device As New OpenApiDevice.DeviceServer(file)
+        device.Start(0)
+        m_Devices.Add(device)
+        Return device
+    End Function
+
+    ''' <summary>The plug-in set up as the program sets it up for a device it opens.</summary>
+    Private Function NewPlugin(ByVal device As OpenApiDevice.DeviceServer) As CGsLpPh30Plugin
+        Dim plugin As New CGsLpPh30Plugin With {.DataFolderPath = m_Folder & Path.DirectorySeparatorChar, .LogFolderPath = m_Folder, .HelpFolderPath = m_Folder, .CryptoKey = "plugin168-tests", .MessageBoxTitle = "Plugin168Tests"}
+        Dim dmi As New CDeviceManagementInfo With {.HostAddress = "127.0.0.1:" & device.Port, .RegisterName = "stand-in"}
+        dmi.AdminInfo.SavePassword = True
+        ' The address book and the users and tracks are read, nothing else.
+        For Each func As PluginDefine.CEnumDefine.EFunction In [Enum].GetValues(GetType(PluginDefine.CEnumDefine.EFunction)).Cast(Of PluginDefine.CEnumDefine.EFunction).Distinct()
+            Dim config As New CLoadConfig(func)
+            config.DoLoad = (func = PluginDefine.CEnumDefine.EFunction.Address OrElse func = PluginDefine.CEnumDefine.EFunction.Authentication)
+            dmi.LoadConfigList.Add(config)
+        Next
+        plugin.TargetDeviceManagementInfo = dmi
+        Return plugin
+    End Function
+
+    ''' <summary>Opens the device as the program does after the admin check and shows its window, which loads the device.</summary>
+    Private Function Open(ByVal plugin As CGsLpPh30Plugin) As FDeviceView
+        plugin.TargetDeviceManagementInfo.AdminInfo.Password = Password
+        Dim view As FDeviceView = Assert.IsType(Of FDeviceView)(plugin.GetDeviceInfoForm())
+        m_Views.Add(view)
+        Answering(Sub()
+                      view.Show()
+                      Dim until As Date = Date.Now.AddSeconds(30)
+                      Do While view.TargetDevice Is Nothing AndAlso Date.Now < until
+                          Application.DoEvents()
+                      Loop
+                  End Sub)
+        Assert.NotNull(view.TargetDevice)
+        Return view
+    End Function
+
+    ''' <summary>Runs the action while a timer presses the default button of each dialog that asks; returns their names.</summary>
+    Private Shared Function Answering(ByVal action As Action) As List(Of String)
+        Dim asked As New List(Of String)
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If form.Modal AndAlso form.Visible AndAlso form.AcceptButton IsNot Nothing Then
+                                           asked.Add(form.Name)
+                                           form.AcceptButton.PerformClick()
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Stop()
+            timer.Dispose()
+        End Try
+        Return asked
+    End Function
+
+    Private Shared Function Names(ByVal list As ListView) As IEnumerable(Of String)
+        Return list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToList()
+    End Function
+
+    Private Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
+        Return Assert.IsType(Of T)(Assert.Single(parent.Controls.Find(name, True)))
+    End Function
+
+    <Fact>
+    Public Sub FirstLoadShowsTheAddressBookUsersAndTracks()
+        Dim view As FDeviceView = Open(NewPlugin(StartDevice()))
+
+        Assert.Equal({"Sales", "Support", "Accounts"}, Names(Find(Of ListView)(view, "lstAbbr")))
+        Assert.Equal({"alice", "Public", "bob"}, Names(Find(Of ListView)(view, "lstUser")))
+        Assert.NotEmpty(Names(Find(Of ListView)(view, "lstTrack")))
+    End Sub
+
+    <Fact>
+    Public Sub AnEntryRenamedAndWrittenIsOnTheDeviceWhenOpenedAgain()
+        Dim device As OpenApiDevice.DeviceServer = StartDevice()
+        Dim view As FDeviceView = Open(NewPlugin(device))
+        Dim list As ListView = Find(Of ListView)(view, "lstAbbr")
+        ' The user renames the second entry in the list, then writes.
+        list.Items(1).Selected = True
+        Find(Of TextBox)(view, "txtAbbrName").Text = "Service desk"
+        Assert.Equal("Service desk", CType(list.Items(1).Tag, CAbbr).Name)
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Assert.Equal({"Sales", "Service desk", "Accounts"}, Names(Find(Of ListView)(Open(NewPlugin(device)), "lstAbbr")))
+    End Sub
+
+    <Fact>
+    Public Sub AWrongAdminPasswordIsRefused()
+        Dim plugin As CGsLpPh30Plugin = NewPlugin(StartDevice())
+        Dim result As Boolean = True
+        Answering(Sub() result = plugin.ConfirmAdmin("wrong", Nothing))
+        Assert.False(result)
+        Answering(Sub() result = plugin.ConfirmAdmin(Password, Nothing))
+        Assert.True(result)
+    End Sub
+
+End Class
