@@ -306,7 +306,7 @@ Namespace Global.DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
             ScanSetting = 155
             ScanTest = 156
             ScanToPC = 157
-            ScanTo宛先設定 = Address
+            ScanTo宛先設定 = 158
             SDSLBackup = 159
             SecurePDF = 160
             SEND = 161

@@ -80,7 +80,7 @@ Namespace ComSequence
                     End If
 
                     ' NBR-XXX ADD 2012/03/22 (搭載) start ----------
-                    If isDoLoad(m_DeviceManagementInfo, EFunction.ScanTo宛先設定) Then
+                    If isDoLoad(m_DeviceManagementInfo, EFunction.Address) Then
                         m_ResultDevice.DeviceDataB02.Address = m_targetDevice.DeviceDataB02.Address.Copy
                     End If
                     ' NBR-XXX ADD 2012/03/22  -------- end
@@ -202,7 +202,7 @@ Namespace ComSequence
                 '---------------------------------------------------------------------
                 ' 宛先情報チェック
                 '---------------------------------------------------------------------
-                If Me.m_DeviceManagementInfo.IsLoadFunction(EFunction.ScanTo宛先設定) Then
+                If Me.m_DeviceManagementInfo.IsLoadFunction(EFunction.Address) Then
                     '' NBR-XXX ADD 2012/03/22 (搭載) start ----------
                     If Not WriteAddressData() Then Return False
                     ' 宛先の再取得（ボックスIDの再取得のため宛先設定の有無にかかわらずおこなう）
@@ -226,7 +226,7 @@ Namespace ComSequence
                 End If
 
                 ' BR-N668 ADD 2011/09/05 From Here ------
-                If Me.m_DeviceManagementInfo.IsLoadFunction(EFunction.ScanTo宛先設定) Then
+                If Me.m_DeviceManagementInfo.IsLoadFunction(EFunction.Address) Then
                     ' Runs after the box list is reread, so address entries pick up the box names
                     ' now on the device.
                     CAddressDataUtility.UpdateBoxNameForAddress(m_targetDevice.DeviceDataB02.Address.AbbrCollection, m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList)
