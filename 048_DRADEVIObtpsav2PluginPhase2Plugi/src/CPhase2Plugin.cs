@@ -14,6 +14,7 @@ using DRADEVIO.bt.psa.v2.PluginLog;
 using DRADEVIO.bt.psa.v2.Plugin.Phase2Plugin.Library;
 using DRADEVIO.bt.psa.v2.SdkLib.Common;
 using DRADEVIO.bt.psa.v2.Plugin.Phase2Plugin.GUI.Main;
+using CEnumDefine = DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine;
 
 namespace DRADEVIO.bt.psa.v2.Plugin.Phase2Plugin
 {
