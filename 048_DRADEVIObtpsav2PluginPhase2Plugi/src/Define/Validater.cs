@@ -1,4 +1,9 @@
+// Shared with plug-in 083 (R2Ph20Plugin), which compiles this file under its own namespace.
+#if R2PH20PLUGIN
+namespace DRADEVIO.bt.psa.v2.Plugin.R2Ph20Plugin.Define
+#else
 namespace DRADEVIO.bt.psa.v2.Plugin.Phase2Plugin.Define
+#endif
 {
     /// <summary>
     /// The device whose settings are checked, set once the device window has loaded: the plugin's

@@ -1,6 +1,11 @@
 using System.Resources;
 
+// Shared with plug-in 083 (R2Ph20Plugin), which compiles this file under its own namespace.
+#if R2PH20PLUGIN
+namespace DRADEVIO.bt.psa.v2.Plugin.R2Ph20Plugin.Library
+#else
 namespace DRADEVIO.bt.psa.v2.Plugin.Phase2Plugin.Library
+#endif
 {
     /// <summary>
     /// The plugin's texts, from CResource.resx beside this file.

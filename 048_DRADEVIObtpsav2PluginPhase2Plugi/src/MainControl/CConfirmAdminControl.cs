@@ -1,16 +1,22 @@
+using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine;
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement;
 
+// Shared with plug-in 083 (R2Ph20Plugin), which compiles this file under its own namespace.
+#if R2PH20PLUGIN
+namespace DRADEVIO.bt.psa.v2.Plugin.R2Ph20Plugin.MainControl
+#else
 namespace DRADEVIO.bt.psa.v2.Plugin.Phase2Plugin.MainControl
+#endif
 {
     /// <summary>
     /// Confirms the administrator password of a device through the v2 SdkLib's controller.
     /// </summary>
     public class CConfirmAdminControl
     {
-        private readonly CPhase2Plugin m_Plugin;
+        private readonly AbstractDevicePlugin m_Plugin;
         private readonly string m_LogFolderPath;
 
-        public CConfirmAdminControl(CDeviceManagementInfo deviceManagementInfo, string logFolderPath, CPhase2Plugin plugin)
+        public CConfirmAdminControl(CDeviceManagementInfo deviceManagementInfo, string logFolderPath, AbstractDevicePlugin plugin)
         {
             DeviceManagementInfo = deviceManagementInfo;
             m_LogFolderPath = logFolderPath;

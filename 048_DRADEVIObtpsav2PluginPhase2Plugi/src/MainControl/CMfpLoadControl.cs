@@ -2,11 +2,17 @@ using System.Windows.Forms;
 using DRADEVIO.bt.psa.v2.DataObject;
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine;
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement;
-using DRADEVIO.bt.psa.v2.Plugin.Phase2Plugin.GUI.Main;
-using DRADEVIO.bt.psa.v2.Plugin.Phase2Plugin.Library;
 
+// Shared with plug-in 083 (R2Ph20Plugin), which compiles this file under its own namespace.
+#if R2PH20PLUGIN
+namespace DRADEVIO.bt.psa.v2.Plugin.R2Ph20Plugin.MainControl
+#else
 namespace DRADEVIO.bt.psa.v2.Plugin.Phase2Plugin.MainControl
+#endif
 {
+    using GUI.Main;
+    using Library;
+
     /// <summary>
     /// デバイス読込処理: the first load (the device window) and the load of a device or its local
     /// file through the v2 SdkLib.
@@ -15,11 +21,11 @@ namespace DRADEVIO.bt.psa.v2.Plugin.Phase2Plugin.MainControl
     {
         private readonly string m_DataFolderPath;
         private readonly string m_LogFolderPath;
-        private readonly CPhase2Plugin m_Plugin;
+        private readonly AbstractDevicePlugin m_Plugin;
         private readonly Form m_Parent;
         private readonly bool m_Reload;
 
-        public CMfpLoadControl(CDeviceManagementInfo deviceManagementInfo, string dataFolderPath, string logFolderPath, string helpFolderPath, CPhase2Plugin plugin, Form parent, bool reload)
+        public CMfpLoadControl(CDeviceManagementInfo deviceManagementInfo, string dataFolderPath, string logFolderPath, string helpFolderPath, AbstractDevicePlugin plugin, Form parent = null, bool reload = false)
         {
             DeviceManagementInfo = deviceManagementInfo;
             m_DataFolderPath = dataFolderPath;

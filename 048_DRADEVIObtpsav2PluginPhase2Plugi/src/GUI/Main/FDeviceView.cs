@@ -4,13 +4,20 @@ using System.Windows.Forms;
 using DRADEVIO.bt.psa.v2.DataObject;
 using DRADEVIO.bt.psa.v2.DataObject.Device.Address;
 using DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth;
+using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine;
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement;
-using DRADEVIO.bt.psa.v2.Plugin.Phase2Plugin.Library;
-using DRADEVIO.bt.psa.v2.Plugin.Phase2Plugin.MainControl;
 using EEditFlag = DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag;
 
+// Shared with plug-in 083 (R2Ph20Plugin), which compiles this file under its own namespace.
+#if R2PH20PLUGIN
+namespace DRADEVIO.bt.psa.v2.Plugin.R2Ph20Plugin.GUI.Main
+#else
 namespace DRADEVIO.bt.psa.v2.Plugin.Phase2Plugin.GUI.Main
+#endif
 {
+    using Library;
+    using MainControl;
+
     /// <summary>
     /// The device window that GetDeviceInfoFormImpl returns: the loaded address book, users and
     /// account tracks in three lists (the selected address entry's name is edited below its list),
@@ -18,7 +25,7 @@ namespace DRADEVIO.bt.psa.v2.Plugin.Phase2Plugin.GUI.Main
     /// </summary>
     public class FDeviceView : Form
     {
-        private readonly CPhase2Plugin m_Plugin;
+        private readonly AbstractDevicePlugin m_Plugin;
         private readonly MenuStrip mnuMain = new MenuStrip();
         private readonly TabControl tabMain = new TabControl { Name = "tabMain", Dock = DockStyle.Fill };
         private readonly ListView lstAbbr = new ListView { Name = "lstAbbr", MultiSelect = false };
@@ -30,7 +37,7 @@ namespace DRADEVIO.bt.psa.v2.Plugin.Phase2Plugin.GUI.Main
         public CDevice TargetDevice { get; set; }
         public CDeviceManagementInfo TargetDeviceManagementInfo { get; set; }
 
-        public FDeviceView(CPhase2Plugin plugin)
+        public FDeviceView(AbstractDevicePlugin plugin)
         {
             m_Plugin = plugin;
             Name = "FDeviceView";

@@ -6,26 +6,36 @@ using System.Windows.Forms;
 using DRADEVIO.bt.psa.v2.DataObject.Device.Address;
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine;
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement;
-using DRADEVIO.bt.psa.v2.Plugin.Phase2Plugin;
-using DRADEVIO.bt.psa.v2.Plugin.Phase2Plugin.GUI.Main;
 using Xunit;
 
-namespace Plugin048.Tests
+namespace PluginV2.Tests
 {
+    /// <summary>Plug-in 048 (Phase2).</summary>
+    public class Plugin048Tests : PluginV2Tests
+    {
+        protected override AbstractDevicePlugin CreatePlugin() { return new DRADEVIO.bt.psa.v2.Plugin.Phase2Plugin.CPhase2Plugin(); }
+    }
+
+    /// <summary>Plug-in 083 (R2Ph20).</summary>
+    public class Plugin083Tests : PluginV2Tests
+    {
+        protected override AbstractDevicePlugin CreatePlugin() { return new DRADEVIO.bt.psa.v2.Plugin.R2Ph20Plugin.CR2Ph20Plugin(); }
+    }
+
     /// <summary>
-    /// Plug-in 048 as the program drives it (042's OpenDevice: the folders and the device's
+    /// The v2 C# plug-ins (048, 083) as the program drives them (042's OpenDevice: the folders and the device's
     /// management info are set, ConfirmAdmin, then GetDeviceInfoForm, whose window loads the device
     /// when it is shown), against the stand-in device (stubs/OpenApiDevice) started in process with
     /// SdkLibV2.Tests' device-v23.xml made an OpenAPI 2.0 device.
     /// </summary>
-    public class Plugin048Tests : IDisposable
+    public abstract class PluginV2Tests : IDisposable
     {
         private const string Password = "12345678";
-        private readonly string m_Folder = Path.Combine(Path.GetTempPath(), "Plugin048Tests" + Guid.NewGuid().ToString("N"));
+        private readonly string m_Folder = Path.Combine(Path.GetTempPath(), "PluginV2Tests" + Guid.NewGuid().ToString("N"));
         private readonly List<OpenApiDevice.DeviceServer> m_Devices = new List<OpenApiDevice.DeviceServer>();
         private readonly List<Form> m_Views = new List<Form>();
 
-        public Plugin048Tests()
+        protected PluginV2Tests()
         {
             Directory.CreateDirectory(m_Folder);
         }
@@ -48,10 +58,17 @@ namespace Plugin048.Tests
             return device;
         }
 
+        protected abstract AbstractDevicePlugin CreatePlugin();
+
         /// <summary>The plug-in set up as the program sets it up for a device it opens.</summary>
-        private CPhase2Plugin NewPlugin(OpenApiDevice.DeviceServer device)
+        private AbstractDevicePlugin NewPlugin(OpenApiDevice.DeviceServer device)
         {
-            CPhase2Plugin plugin = new CPhase2Plugin { DataFolderPath = m_Folder + Path.DirectorySeparatorChar, LogFolderPath = m_Folder, HelpFolderPath = m_Folder, CryptoKey = "plugin048-tests", MessageBoxTitle = "Plugin048Tests" };
+            AbstractDevicePlugin plugin = CreatePlugin();
+            plugin.DataFolderPath = m_Folder + Path.DirectorySeparatorChar;
+            plugin.LogFolderPath = m_Folder;
+            plugin.HelpFolderPath = m_Folder;
+            plugin.CryptoKey = "pluginv2-tests";
+            plugin.MessageBoxTitle = "PluginV2Tests";
             CDeviceManagementInfo dmi = new CDeviceManagementInfo { HostAddress = "127.0.0.1:" + device.Port, RegisterName = "stand-in" };
             dmi.AdminInfo.SavePassword = true;
             // The address book and the users and tracks are read, nothing else.
@@ -64,18 +81,20 @@ namespace Plugin048.Tests
         }
 
         /// <summary>Opens the device as the program does after the admin check and shows its window, which loads the device.</summary>
-        private FDeviceView Open(CPhase2Plugin plugin)
+        private Form Open(AbstractDevicePlugin plugin)
         {
             plugin.TargetDeviceManagementInfo.AdminInfo.Password = Password;
-            FDeviceView view = Assert.IsType<FDeviceView>(plugin.GetDeviceInfoForm());
+            Form view = plugin.GetDeviceInfoForm();
+            Assert.Equal("FDeviceView", view.Name);
             m_Views.Add(view);
+            ListView list = Find<ListView>(view, "lstAbbr");
             Answering(() =>
             {
                 view.Show();
                 DateTime until = DateTime.Now.AddSeconds(30);
-                while (view.TargetDevice == null && DateTime.Now < until) Application.DoEvents();
+                while (list.Items.Count == 0 && !view.IsDisposed && DateTime.Now < until) Application.DoEvents();
             });
-            Assert.NotNull(view.TargetDevice);
+            Assert.NotEmpty(list.Items);
             return view;
         }
 
@@ -109,7 +128,7 @@ namespace Plugin048.Tests
         [Fact]
         public void FirstLoadShowsTheAddressBookUsersAndTracks()
         {
-            FDeviceView view = Open(NewPlugin(StartDevice()));
+            Form view = Open(NewPlugin(StartDevice()));
 
             Assert.Equal(new[] { "Sales", "Support", "Accounts" }, Names(Find<ListView>(view, "lstAbbr")));
             Assert.Equal(new[] { "alice", "Public", "bob" }, Names(Find<ListView>(view, "lstUser")));
@@ -120,7 +139,7 @@ namespace Plugin048.Tests
         public void AnEntryRenamedAndWrittenIsOnTheDeviceWhenOpenedAgain()
         {
             OpenApiDevice.DeviceServer device = StartDevice();
-            FDeviceView view = Open(NewPlugin(device));
+            Form view = Open(NewPlugin(device));
             ListView list = Find<ListView>(view, "lstAbbr");
             // The user renames the second entry in the list, then writes.
             list.Items[1].Selected = true;
@@ -134,7 +153,7 @@ namespace Plugin048.Tests
         [Fact]
         public void AWrongAdminPasswordIsRefused()
         {
-            CPhase2Plugin plugin = NewPlugin(StartDevice());
+            AbstractDevicePlugin plugin = NewPlugin(StartDevice());
             bool result = true;
             Answering(() => result = plugin.ConfirmAdmin("wrong", null));
             Assert.False(result);
