@@ -20,13 +20,6 @@ Namespace GUI
 #End Region
 
 #Region "定数"
-        Public Const TreeItem_PowerManageRoot As Integer = TreeItem_AdminSetting + 6       '電源管理機能_Root
-        Public Const TreeItem_IpFilterRoot As Integer = TreeItem_PowerManageRoot + 8       'IPフィルタリング_Root
-        Public Const TreeItem_Ipv6FilterRoot As Integer = TreeItem_IpFilterRoot + 63       'IPv6フィルタリング_Root
-        ''' <summary>
-        ''' 70 + 32 = 102.
-        ''' </summary>
-        Public Const TreeItem_AuthLdapCardInformationWriteSetting As Integer = TreeItem_AuthLdapServerSetting + 32
 
 
 #End Region

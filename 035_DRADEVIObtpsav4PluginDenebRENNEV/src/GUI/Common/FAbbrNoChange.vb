@@ -399,7 +399,7 @@ Public Class FAbbrNoChange
     ''' <summary>
     ''' Indexes myAbbrList by position, not by speed-dial number.
     ''' </summary>
-    Default Private Property GetAbbr(ByVal intObjectIndex As Integer) As Device.Address.CAbbr
+    Default Friend Property GetAbbr(ByVal intObjectIndex As Integer) As Device.Address.CAbbr
         Get
             Return Me.myAbbrList.Item(intObjectIndex)
         End Get

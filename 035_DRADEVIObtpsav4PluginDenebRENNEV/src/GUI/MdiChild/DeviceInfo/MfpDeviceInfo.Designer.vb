@@ -1,6 +1,6 @@
 Namespace GUI.MdiChild.DeviceInfo
 Partial Class MfpDeviceInfo
-    Inherits DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library.AbstractMfpView
+    Inherits DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.MdiChild.AbstractMfpView
 
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

@@ -1,0 +1,260 @@
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.MdiChild
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
+Imports NodeType = DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType
+
+Namespace GUI.Main
+    ''' <summary>
+    ''' The device window that GetDeviceInfoFormImpl returns: an MDI parent with the function tree
+    ''' on the left, the Mfp* child of the selected node, the File menu and the Load, Write and
+    ''' Close buttons. It loads the device when it is first shown.
+    ''' </summary>
+    Public Class FDeviceView
+        Inherits System.Windows.Forms.Form
+
+#Region "Controls"
+        Friend WithEvents mnuMain As New MenuStrip
+        Friend mnuFile As New ToolStripMenuItem
+        Friend WithEvents mnuLoadFromDevice As New ToolStripMenuItem
+        Friend WithEvents mnuWriteToDevice As New ToolStripMenuItem
+        Friend WithEvents mnuFileClose As New ToolStripMenuItem
+
+        Friend pnlLeft As New Panel With {.Name = "pnlLeft", .Dock = DockStyle.Left, .Width = 220}
+        Friend lblSelectFunction_Acs As New Label With {.Name = "lblSelectFunction_Acs", .Dock = DockStyle.Top, .Height = 20}
+        Friend WithEvents tvwFunction As New TreeView With {.Name = "tvwFunction", .Dock = DockStyle.Fill, .HideSelection = False}
+        Friend pnlButton As New Panel With {.Name = "pnlButton", .Dock = DockStyle.Bottom, .Height = 40}
+        Friend WithEvents btnLoad_AcsD As New Button With {.Name = "btnLoad_AcsD", .Width = 100, .Top = 8, .Left = 8}
+        Friend WithEvents btnWrite_AcsD As New Button With {.Name = "btnWrite_AcsD", .Width = 100, .Top = 8, .Left = 116}
+        Friend WithEvents btnCancel_AcsD As New Button With {.Name = "btnCancel_AcsD", .Width = 100, .Top = 8, .Left = 224}
+        Friend pgbProgress As New ProgressBar With {.Name = "pgbProgress", .Width = 200, .Top = 10, .Left = 340, .Visible = False}
+#End Region
+
+#Region "Members"
+        Private m_Plugin As CDenebRENNEVOPh10Plugin
+        Private m_ParameterInfo As CParameterInfo
+        Private m_Views() As AbstractMfpView
+
+        Public Property LogFolderPath() As String
+        Public Property TargetDevice() As DataObjectV71.CDevice
+        Public Property TargetDeviceManagementInfo() As CDeviceManagementInfo
+#End Region
+
+        Public Sub New(ByVal _DenebRENNEVOPh10Plugin As CDenebRENNEVOPh10Plugin)
+            m_Plugin = _DenebRENNEVOPh10Plugin
+            Me.Name = "FDeviceView"
+            Me.IsMdiContainer = True
+            Me.ClientSize = New Drawing.Size(900, 600)
+            Me.StartPosition = FormStartPosition.CenterParent
+
+            ' Menu texts are the FDeviceView.MenuItem_n_m resources, in menu order.
+            AddMenu(Nothing, mnuFile, "GUI.Main.FDeviceView.MenuItem_0")                              ' File
+            AddMenu(mnuFile, mnuLoadFromDevice, "GUI.Main.FDeviceView.MenuItem_0_0")                  ' Load from device
+            AddMenu(mnuFile, mnuWriteToDevice, "GUI.Main.FDeviceView.MenuItem_0_1")                   ' Write to device
+            mnuFile.DropDownItems.Add(New ToolStripSeparator)
+            AddMenu(mnuFile, mnuFileClose, "GUI.Main.FDeviceView.MenuItem_0_10")                      ' Close
+
+            lblSelectFunction_Acs.Text = CResource.GetResource("GUI.Main.FDeviceView.pnlMain.pnlLeft.lblSelectFunction_Acs", "", "") ' Select a function
+            btnLoad_AcsD.Text = CResource.GetResource("GUI.Main.FDeviceView.pnlButton.btnLoad_AcsD", "", "")     ' Load
+            btnWrite_AcsD.Text = CResource.GetResource("GUI.Main.FDeviceView.pnlButton.btnWrite_AcsD", "", "")   ' Write
+            btnCancel_AcsD.Text = CResource.GetResource("GUI.Main.FDeviceView.pnlButton.btnCancel_AcsD", "", "") ' Close
+            pnlLeft.Controls.Add(tvwFunction)
+            pnlLeft.Controls.Add(lblSelectFunction_Acs)
+            pnlButton.Controls.AddRange(New Control() {btnLoad_AcsD, btnWrite_AcsD, btnCancel_AcsD, pgbProgress})
+            Me.Controls.Add(pnlLeft)
+            Me.Controls.Add(pnlButton)
+            Me.Controls.Add(mnuMain)
+            Me.MainMenuStrip = mnuMain
+        End Sub
+
+        Private Sub AddMenu(ByVal parent As ToolStripMenuItem, ByVal item As ToolStripMenuItem, ByVal key As String)
+            item.Name = key.Substring(key.LastIndexOf(".") + 1)
+            item.Text = CResource.GetResource(key, "", "")
+            If parent Is Nothing Then
+                mnuMain.Items.Add(item)
+            Else
+                parent.DropDownItems.Add(item)
+            End If
+        End Sub
+
+#Region "Device data"
+        ''' <summary>
+        ''' The device data shown: set by the load.
+        ''' </summary>
+        Public WriteOnly Property DeviceData() As DataObjectV71.CDevice
+            Set(ByVal value As DataObjectV71.CDevice)
+                Me.TargetDevice = value
+            End Set
+        End Property
+
+        Protected Overrides Sub OnShown(ByVal e As EventArgs)
+            MyBase.OnShown(e)
+            If Not LoadDevice() Then
+                Me.Close()
+            End If
+        End Sub
+
+        ''' <summary>
+        ''' Loads the device (or its local file) and rebuilds the tree and the children from it.
+        ''' </summary>
+        Public Function LoadDevice() As Boolean
+            Dim control As New CMfpLoadControl(Me.TargetDeviceManagementInfo, m_Plugin.DataFolderPath, Me.LogFolderPath, m_Plugin.HelpFolderPath, m_Plugin, Me, m_ParameterInfo IsNot Nothing)
+            If control.LoadDeviceSetting() Is Nothing Then
+                Dim msg As New CMessageBox(m_Plugin.MessageBoxTitle)
+                msg.ShowErrorMsg("Message_LoadError", "")
+                Return False
+            End If
+            BuildFunctionTree()
+            Return True
+        End Function
+
+        Private Sub BuildFunctionTree()
+            For Each child As Form In Me.MdiChildren
+                child.Close()
+            Next
+            m_ParameterInfo = New CParameterInfo(Me.TargetDeviceManagementInfo, m_Plugin.MessageBoxTitle, m_Plugin.DataFolderPath, m_Plugin.HelpFolderPath, Me.TargetDevice)
+            m_ParameterInfo.FDeviceView = Me
+            ReDim m_Views(UBound(m_ParameterInfo.FunctionValueArray))
+            m_ParameterInfo.AbstractMfpView = m_Views
+            tvwFunction.Nodes.Clear()
+            Dim parent As TreeNode = Nothing
+            For i As Integer = 0 To UBound(m_ParameterInfo.FunctionValueArray)
+                Dim nodeType As NodeType = m_ParameterInfo.FunctionValueArray(i)
+                Dim isRoot As Boolean = nodeType.ToString().EndsWith("RootType")
+                If Not isRoot AndAlso Not HasView(nodeType) Then Continue For
+                Dim node As New TreeNode(m_ParameterInfo.FunctionStringArray(i)) With {.Tag = nodeType, .NodeFont = tvwFunction.Font}
+                m_ParameterInfo.FunctionNodeArray(i) = node
+                If isRoot Then
+                    tvwFunction.Nodes.Add(node)
+                    parent = node
+                ElseIf parent IsNot Nothing Then
+                    parent.Nodes.Add(node)
+                End If
+            Next
+            ' Roots without a child that has a window are dropped.
+            For Each root As TreeNode In tvwFunction.Nodes.Cast(Of TreeNode).ToList()
+                If root.Nodes.Count = 0 AndAlso Not HasView(CType(root.Tag, NodeType)) Then
+                    m_ParameterInfo.FunctionNodeArray(Array.IndexOf(m_ParameterInfo.FunctionValueArray, root.Tag)) = Nothing
+                    root.Remove()
+                End If
+            Next
+            tvwFunction.ExpandAll()
+            m_ParameterInfo.UpdateTree(Me.TargetDevice)
+            If tvwFunction.Nodes.Count > 0 Then tvwFunction.SelectedNode = tvwFunction.Nodes(0)
+        End Sub
+
+        Private Shared Function HasView(ByVal nodeType As NodeType) As Boolean
+            Select Case nodeType
+                Case NodeType.DeviceSystemType, NodeType.DeviceCounterType, NodeType.BoxList
+                    Return True
+            End Select
+            Return False
+        End Function
+
+        Private Function CreateView(ByVal nodeType As NodeType) As AbstractMfpView
+            Dim info As CDeviceManagementInfo = Me.TargetDeviceManagementInfo
+            Dim device As DataObjectV71.CDevice = Me.TargetDevice
+            Select Case nodeType
+                Case NodeType.DeviceSystemType
+                    Return New MdiChild.DeviceInfo.MfpDeviceInfo(info, device, m_ParameterInfo)
+                Case NodeType.DeviceCounterType
+                    Return New MdiChild.DeviceInfo.MfpCounterInfo(info, device, m_ParameterInfo)
+                Case NodeType.BoxList
+                    Return New MdiChild.BoxInfo.MfpBoxList(info, device, m_ParameterInfo)
+            End Select
+            Return Nothing
+        End Function
+
+        Private Sub tvwFunction_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles tvwFunction.AfterSelect
+            Dim index As Integer = Array.IndexOf(m_ParameterInfo.FunctionValueArray, e.Node.Tag)
+            If m_Views(index) Is Nothing Then
+                m_Views(index) = CreateView(CType(e.Node.Tag, NodeType))
+                If m_Views(index) Is Nothing Then
+                    SetMenuEnabled()
+                    Return
+                End If
+                m_Views(index).MdiParent = Me
+                m_Views(index).FormBorderStyle = FormBorderStyle.None
+                m_Views(index).Dock = DockStyle.Fill
+                m_Views(index).Show()
+            End If
+            m_Views(index).BringToFront()
+            SetMenuEnabled()
+        End Sub
+
+        ''' <summary>
+        ''' Switches Write on while the data differs from the device's (an edited or added entry).
+        ''' </summary>
+        Public Sub SetMenuEnabled()
+            Dim edited As Boolean = Me.TargetDeviceManagementInfo.IsLocalFileManagement OrElse Not Me.TargetDevice.DeviceData.Equals(Me.TargetDevice.DeviceDataB02)
+            mnuWriteToDevice.Enabled = edited
+            btnWrite_AcsD.Enabled = edited
+        End Sub
+
+        ''' <summary>True when the function tree holds the LDAP server setting node.</summary>
+        Public ReadOnly Property ExistsAuthLdapSetingNode() As Boolean
+            Get
+                Return HasNode(NodeType.AuthLdapServerSetting)
+            End Get
+        End Property
+
+        ''' <summary>True when the function tree holds the easy-login (PrintEasy) node.</summary>
+        Public ReadOnly Property ExsitPrintEasySettingNode() As Boolean
+            Get
+                Return HasNode(NodeType.PrintEasyAuthentication)
+            End Get
+        End Property
+
+        Private Function HasNode(ByVal nodeType As NodeType) As Boolean
+            Dim index As Integer = Array.IndexOf(m_ParameterInfo.FunctionValueArray, nodeType)
+            Return index >= 0 AndAlso m_ParameterInfo.FunctionNodeArray(index) IsNot Nothing
+        End Function
+
+        ''' <summary>The progress of a load or write.</summary>
+        Public Sub OnNextProgress(ByVal progress As Double)
+            pgbProgress.Value = CInt(Math.Max(0, Math.Min(100, progress)))
+        End Sub
+
+        ''' <summary>The progress bar is shown while a write runs.</summary>
+        Public Sub OnPauseProgress(ByVal isStart As Boolean)
+            pgbProgress.Visible = isStart
+        End Sub
+
+        ''' <summary>A write moves on to the next device; one device here.</summary>
+        Public Sub OnNextDevice(ByVal status As String)
+            pgbProgress.Value = 0
+        End Sub
+#End Region
+
+#Region "Load, write"
+        Private Sub LoadFromDevice(ByVal sender As Object, ByVal e As EventArgs) Handles btnLoad_AcsD.Click, mnuLoadFromDevice.Click
+            LoadDevice()
+        End Sub
+
+        Private Sub WriteToDevice(ByVal sender As Object, ByVal e As EventArgs) Handles btnWrite_AcsD.Click, mnuWriteToDevice.Click
+            WriteDevice()
+        End Sub
+
+        ''' <summary>
+        ''' Writes the window's data to the device (or its local file) and shows what was written.
+        ''' </summary>
+        Public Function WriteDevice() As Boolean
+            Dim result As Boolean
+            Dim control As New CMfpWriteControl(Me.TargetDeviceManagementInfo, Me.TargetDevice, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, False, False, Me)
+            Dim device As DataObjectV71.CDevice = control.WriteDeviceSetting(result)
+            If result Then
+                Me.TargetDevice = device
+                BuildFunctionTree()
+            Else
+                Dim msg As New CMessageBox(m_Plugin.MessageBoxTitle)
+                msg.ShowErrorMsg("Message_WriteError", "")
+            End If
+            Return result
+        End Function
+
+        Private Sub CloseView(ByVal sender As Object, ByVal e As EventArgs) Handles btnCancel_AcsD.Click, mnuFileClose.Click
+            Me.Close()
+        End Sub
+#End Region
+
+    End Class
+End Namespace
