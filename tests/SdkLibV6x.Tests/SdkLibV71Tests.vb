@@ -2,6 +2,7 @@ Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 Imports DRADEVIO.bt.psa.v4.DataObjectV71
 Imports DRADEVIO.bt.psa.v4.SdkLibV71.ComSequence
 Imports DRADEVIO.bt.psa.v4.SdkLibV71.PublicInterface
+Imports DRADEVIO.bt.psa.v4.SdkLibV71.ExecutableTask
 
 ''' <summary>SdkLibV71 (163): the load, write and admin password check that plug-in 035 runs, against the stand-in device.</summary>
 Public Class SdkLibV71Tests
@@ -68,6 +69,43 @@ Public Class SdkLibV71Tests
 
         Assert.Equal(accepted, controller.LoadResult)
         Assert.Equal(expected, controller.LastError)
+    End Sub
+
+    <Fact>
+    Public Sub BulkCopySourceTaskGivesTheDeviceInEveryOlderVersion()
+        ' As plug-in 035's GetBulkCopySourceDeviceLoadTask makes it and function plug-in 119 runs it
+        ' (Sdk2Com's CBulkCopyLoad takes the V3.0 device of DeviceDataList).
+        ' The plug-in keeps the device's local file from its first load; the task starts from it.
+        Dim info As CDeviceManagementInfo = m_Device.DeviceInfo("12345678")
+        info.LocalFileName = "source.bin"
+        Dim dataFolder As String = m_Device.Folder & Path.DirectorySeparatorChar
+        Dim loaded As CDevice = Load(info).Device
+        loaded.DeviceData = loaded.DeviceDataB02.Copy()
+        Assert.True(CLocalFileConctol.WriteToLocalFile(loaded, info, dataFolder, "key"))
+        Dim task As New CBulkCopySourceDeviceLoadTask(m_Device.Folder, "bulkcopy.log", dataFolder, "key")
+        task.DeviceManagementInfo = info
+        Dim list As DRADEVIO.bt.psa.v2.DataObject.IDevice() = Nothing
+        StandInDevice.OnUiThread(Sub()
+                                     Using parent As New System.Windows.Forms.Form
+                                         task.Parent = parent
+                                         ' The task asks before it talks to a device without SSL: the answer is OK.
+                                         Dim answer As New System.Windows.Forms.Timer With {.Interval = 100}
+                                         AddHandler answer.Tick, Sub()
+                                                                     For Each open As DRADEVIO.bt.psa.v4.SdkLibV71.Gui.FSSLNone In System.Windows.Forms.Application.OpenForms.OfType(Of DRADEVIO.bt.psa.v4.SdkLibV71.Gui.FSSLNone)().ToList()
+                                                                         open.DialogResult = System.Windows.Forms.DialogResult.OK
+                                                                     Next
+                                                                 End Sub
+                                         answer.Start()
+                                         task.Execute()
+                                         answer.Stop()
+                                     End Using
+                                     list = task.DeviceDataList
+                                 End Sub)
+
+        Assert.True(task.ExecuteResult, task.ErrorCode.ToString())
+        Assert.Equal({"Sales", "Support", "Accounts"}, Names(CType(list(0), CDevice).DeviceDataB02))
+        Dim v30 As DRADEVIO.bt.psa.v3.DataObjectV30.CDevice = list.OfType(Of DRADEVIO.bt.psa.v3.DataObjectV30.CDevice)().Single()
+        Assert.Equal({"Sales", "Support", "Accounts"}, v30.DeviceDataB02.Address.AbbrCollection.Cast(Of DRADEVIO.bt.psa.v3.DataObjectV30.Device.Address.CAbbr)().Select(Function(a) a.Name).Where(Function(n) Not String.IsNullOrEmpty(n)).ToArray())
     End Sub
 
 End Class

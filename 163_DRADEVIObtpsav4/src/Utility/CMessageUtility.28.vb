@@ -4,7 +4,6 @@ Imports System.IO
 Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device
 Imports DRADEVIO.bt.psa.v4.DataObjectV2.Device.Project
 Imports DRADEVIO.bt.psa.v4.DataObjectV4.Device
-Imports DRADEVIO.bt.psa.v4.DataObjectV70.Device.Project
 Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address
 Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.Function

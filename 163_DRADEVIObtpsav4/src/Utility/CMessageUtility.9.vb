@@ -7,10 +7,6 @@ Imports System.Xml.Serialization
 Imports DRADEVIO.bt.psa.v4.DataObjectV71
 Imports DataObjectV2Enums = DRADEVIO.bt.psa.v4.DataObjectV2.Common.Enums
 Imports DataObjectV2 = DRADEVIO.bt.psa.v4.DataObjectV2
-Imports DRADEVIO.bt.psa.v4.DataObjectV401
-Imports DRADEVIO.bt.psa.v4.DataObjectV42
-Imports DRADEVIO.bt.psa.v4.DataObjectV613
-Imports DRADEVIO.bt.psa.v4.DataObjectV70
 Imports DRADEVIO.bt.psa.v4.DataObjectInterface
 Imports DRADEVIO.bt.psa.v4.DataObjectInterface.Common
 Imports System.Security.Cryptography

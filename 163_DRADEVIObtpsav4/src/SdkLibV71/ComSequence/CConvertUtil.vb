@@ -87,6 +87,8 @@ Namespace SdkLibV71.ComSequence
             Dim targetList As New CLoadConfigCollection
             Dim m_LoadConfig As CLoadConfig
             For iLoop As Integer = 0 To sourceList.Count - 1
+                ' The program passes a LoadConfig for every function; BackupV71 names fewer, and the others have no place here.
+                If Not [Enum].IsDefined(GetType(BackupV71.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList.Item(iLoop).FunctionKind.ToString) Then Continue For
                 m_LoadConfig = New CLoadConfig
                 m_LoadConfig.FunctionKind = DirectCast(System.Enum.Parse(GetType(BackupVxx.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList.Item(iLoop).FunctionKind.ToString), BackupVxx.MfpData.DeviceManagement.CEnumDefine.EFunction)
                 m_LoadConfig.CanOperate = sourceList.Item(iLoop).CanOperate

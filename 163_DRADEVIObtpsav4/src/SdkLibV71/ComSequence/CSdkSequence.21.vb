@@ -4,12 +4,8 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device
 Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter
 Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.AdminSetting.Permanent
 Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.RemoteScan
-Imports DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common
 Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.Function
 Imports DRADEVIO.bt.psa.v4.DataObjectInterface
-Imports DRADEVIO.bt.psa.v4.DataObjectV42
-Imports DRADEVIO.bt.psa.v4.DataObjectV613
-Imports DRADEVIO.bt.psa.v4.DataObjectV401
 Imports DRADEVIO.OpenAPISDK.BaseLayer.AppRequest
 Imports DRADEVIO.bt.psa.v4.Utility
 Imports System.Net.Sockets

@@ -4,17 +4,14 @@ Imports DRADEVIO.OpenAPISDK.Common
 Imports DRADEVIO.bt.psa.v4.Data
 Imports DRADEVIO.bt.psa.v4.Utility
 Imports DRADEVIO.bt.psa.v4.SdkLibV71.ComSequence
-Imports DRADEVIO.bt.psa.v4.DataObjectV401.B02
 Imports System.IO
 Imports ICSharpCode.SharpZipLib.Zip.Compression.Streams
 Imports DRADEVIO.bt.psa.v4.Common
 Imports System.Xml.Serialization
-Imports DRADEVIO.bt.psa.v4.DataObjectV70.Device.AdminSetting.Permanent
 Imports DRADEVIO.bt.psa.v4.SdkLibV71.Logger
 Imports DRADEVIO.bt.psa.v4.SdkLibV71.Utility
 Imports DRADEVIO.bt.psa.v4.Common.CommonUtility
 Imports DRADEVIO.bt.psa.v4.DataObjectV2.Device.UserAuth
-Imports DRADEVIO.bt.psa.v4.DataObjectV401
 
 
 Namespace SdkLibV71.ComSequence

@@ -10,7 +10,6 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV71
 Imports DRADEVIO.bt.psa.v4.SdkLibV71.Logger.CLoggerUtility
 Imports DRADEVIO.bt.psa.v4.DataConvertV71
 Imports DRADEVIO.bt.psa.v4.DataObjectV2.Device.UserAuth
-Imports DRADEVIO.bt.psa.v4.DataObjectV70.Device.UserAuth.Auth
 Imports DRADEVIO.bt.psa.v4.SdkLibV71.Command
 
 Imports System.Security.Cryptography

@@ -8,7 +8,6 @@ Imports DRADEVIO.OpenAPISDK.BaseLayer.DataModels
 Imports DRADEVIO.OpenAPISDK.BaseLayer.Discovery
 Imports DRADEVIO.OpenAPISDK.Common.Logging
 Imports DRADEVIO.bt.psa.v4.DataObjectV71
-Imports DRADEVIO.bt.psa.v4.DataObjectV70
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 Imports DRADEVIO.bt.psa.v4.SdkLibV71.Logger
 Imports DRADEVIO.bt.psa.v4.Data

@@ -508,7 +508,7 @@ Partial Public MustInherit Class CSdkSequence
 
     ''' <summary>
     ''' Reading always returns -1, whatever was last written. A written value only ends up in
-    ''' Fault.faultcode as its decimal string; for example, 12 becomes "12".
+    ''' Fault.faultcode as its decimal string, when a fault is held; for example, 12 becomes "12".
     ''' </summary>
     Public Property LastSdkError() As Integer
         Get
@@ -517,7 +517,7 @@ Partial Public MustInherit Class CSdkSequence
             Return _return
         End Get
         Set(ByVal value As Integer)
-            Me.Fault.faultcode = CStr(value)
+            If m_Fault IsNot Nothing Then m_Fault.faultcode = CStr(value)
         End Set
     End Property
 

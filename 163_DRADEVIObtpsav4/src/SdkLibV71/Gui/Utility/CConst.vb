@@ -1,0 +1,15 @@
+Namespace SdkLibV71.Gui.Utility
+
+    ''' <summary>
+    ''' Constants that the bulk-copy task reads.
+    ''' </summary>
+    Public Class CConst
+
+        ''' <summary>
+        ''' The application options the plugins read: &lt;LocalApplicationData&gt;\DRADEVIO\PSDA\Systemdata\AppOption.xml.
+        ''' </summary>
+        Public Shared APPOPTION_FILE_NAME As String = String.Format("{0}\Systemdata\AppOption.xml", Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\DRADEVIO\PSDA")
+
+    End Class
+
+End Namespace
