@@ -86,20 +86,33 @@ Public Class SdkLibV71Tests
         task.DeviceManagementInfo = info
         Dim list As DRADEVIO.bt.psa.v2.DataObject.IDevice() = Nothing
         StandInDevice.OnUiThread(Sub()
-                                     Using parent As New System.Windows.Forms.Form
-                                         task.Parent = parent
-                                         ' The task asks before it talks to a device without SSL: the answer is OK.
+                                     ' The task runs from a window's message loop, as 119's wizard runs it; it asks before it
+                                     ' talks to a device without SSL, and the answer is OK.
+                                     Using parent As New System.Windows.Forms.Form With {.ShowInTaskbar = False}
                                          Dim answer As New System.Windows.Forms.Timer With {.Interval = 100}
                                          AddHandler answer.Tick, Sub()
                                                                      For Each open As DRADEVIO.bt.psa.v4.SdkLibV71.Gui.FSSLNone In System.Windows.Forms.Application.OpenForms.OfType(Of DRADEVIO.bt.psa.v4.SdkLibV71.Gui.FSSLNone)().ToList()
                                                                          open.DialogResult = System.Windows.Forms.DialogResult.OK
                                                                      Next
                                                                  End Sub
-                                         answer.Start()
-                                         task.Execute()
-                                         answer.Stop()
+                                         Dim failure As Exception = Nothing
+                                         AddHandler parent.Shown, Sub()
+                                                                      Try
+                                                                          task.Parent = parent
+                                                                          answer.Start()
+                                                                          task.Execute()
+                                                                          list = task.DeviceDataList
+                                                                      Catch ex As Exception
+                                                                          failure = ex
+                                                                      Finally
+                                                                          answer.Stop()
+                                                                          parent.Close()
+                                                                      End Try
+                                                                  End Sub
+                                         System.Windows.Forms.Application.Run(parent)
+                                         answer.Dispose()
+                                         If failure IsNot Nothing Then Throw failure
                                      End Using
-                                     list = task.DeviceDataList
                                  End Sub)
 
         Assert.True(task.ExecuteResult, task.ErrorCode.ToString())
