@@ -739,7 +739,7 @@ Namespace GUI
                 ' flag.
                 Call UpdateAdminTree(enmEditParent, objDevice)
             Else
-                enmEditParent = Device.Common.CEnumDefine.EEditFlag.Normal
+                enmEditParent = Device.Common.CEnumDefine.EEditFlag.Registered
             End If
 
             myFDeviceView.SetMenuEnabled()
@@ -775,7 +775,7 @@ Namespace GUI
             If myDeviceManagementInfo.LoadConfigList.ItemByFunction(CEnumDefine.EFunction.MfpAdminSetting).DoLoad = True Then
                 Call UpdateAdminTree(enmEditParent, objDevice)
             Else
-                enmEditParent = Device.Common.CEnumDefine.EEditFlag.Normal
+                enmEditParent = Device.Common.CEnumDefine.EEditFlag.Registered
             End If
 
             myFDeviceView.SetMenuEnabled()
@@ -815,7 +815,7 @@ Namespace GUI
             '全てのノードを再チェック
             For intIndex = 0 To UBound(FunctionValueArray)
                 '設定されていない機能は無視
-                If enmEditFlag(intIndex) = Device.Common.CEnumDefine.EEditFlag.Disable Then
+                If enmEditFlag(intIndex) = Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                     Continue For
                 End If
                 ' A function with a value but no tree node is skipped. It neither marks its
@@ -846,7 +846,7 @@ Namespace GUI
                                     '子ノードがエラー(=OnError)なら、親ノードもエラーとする(上書きOK)
                                     enmEditFlag(intCheckIndex) = Device.Common.CEnumDefine.EEditFlag.OnError
                                 End If
-                            Case Device.Common.CEnumDefine.EEditFlag.Normal
+                            Case Device.Common.CEnumDefine.EEditFlag.Registered
                                 'まだ、設定されていない場合(=Normal)は子ノードの状態を引き継ぐ
                                 Select Case enmEditFlag(intIndex)
                                     Case Device.Common.CEnumDefine.EEditFlag.Edited
@@ -864,7 +864,7 @@ Namespace GUI
             '最後に制約違反があれば通知
             For intIndex = 0 To UBound(FunctionValueArray)
                 'Disableの場合は、処理を終了
-                If enmEditFlag(intIndex) = Device.Common.CEnumDefine.EEditFlag.Disable Then
+                If enmEditFlag(intIndex) = Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                     Continue For
                 End If
 
@@ -872,7 +872,7 @@ Namespace GUI
                 ' SetNodeText. Node text is set only after all propagation has finished, so a
                 ' parent shows its final state.
                 Select Case enmEditFlag(intIndex)
-                    Case Device.Common.CEnumDefine.EEditFlag.Normal
+                    Case Device.Common.CEnumDefine.EEditFlag.Registered
                         SetNodeText(CParameterInfo.NodeType.Normal, intIndex)
                     Case Device.Common.CEnumDefine.EEditFlag.Edited
                         SetNodeText(CParameterInfo.NodeType.Edited, intIndex)

@@ -101,8 +101,8 @@ Namespace GUI
         ''' </summary>
         Private Function IsAdminSettingError(ByVal enmEditFlag As Device.Common.CEnumDefine.EEditFlag) As Boolean
             Select Case enmEditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.InValid, _
-                    Device.Common.CEnumDefine.EEditFlag.DuplicateKeyInValid
+                Case Device.Common.CEnumDefine.EEditFlag.OnError, _
+                    Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return True
                 Case Else
                     Return False
@@ -115,9 +115,9 @@ Namespace GUI
         ''' </summary>
         Private Function IsAdminSettingEdited(ByVal enmEditFlag As Device.Common.CEnumDefine.EEditFlag) As Boolean
             Select Case enmEditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.Add, _
-                    Device.Common.CEnumDefine.EEditFlag.Updade, _
-                    Device.Common.CEnumDefine.EEditFlag.Delete
+                Case Device.Common.CEnumDefine.EEditFlag.Appended, _
+                    Device.Common.CEnumDefine.EEditFlag.Modified, _
+                    Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return True
                 Case Else
                     Return False

@@ -124,7 +124,7 @@ Namespace MainControl
                         ' replacement is only written back after the Select, so this read must
                         ' stay before that write-back.
                         abbr.AbbrNo = _Device.DeviceData.Address.AbbrCollection(i).AbbrNo
-                        abbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Invalid
+                        abbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
                 _Device.DeviceData.Address.AbbrCollection(i) = abbr
             Next
@@ -139,7 +139,7 @@ Namespace MainControl
                     Case 2
                         groupAbbr = New Device.Address.CGroupAbbr
                         groupAbbr.GroupAbbrNo = _Device.DeviceData.Address.GroupAbbrCollection(i).GroupAbbrNo
-                        groupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Invalid
+                        groupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
                 _Device.DeviceData.Address.GroupAbbrCollection(i) = groupAbbr
             Next
@@ -155,7 +155,7 @@ Namespace MainControl
                     Case 2
                         proKey = New Device.Address.CProgramKey
                         proKey.KeyNo = _Device.DeviceData.Address.ProgramKeyCollection(i).KeyNo
-                        proKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Invalid
+                        proKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
                 _Device.DeviceData.Address.ProgramKeyCollection(i) = proKey
             Next
@@ -169,7 +169,7 @@ Namespace MainControl
                     Case 2
                         Page = New Device.Address.Parameter.CProgramPageName
                         Page.Index = _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(i).Index
-                        Page.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Invalid
+                        Page.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
                 _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(i) = Page
             Next
@@ -185,7 +185,7 @@ Namespace MainControl
                         ' Only subject entries also get Entry set to "False" before ClearData.
                         scanData.SubjectSettingList(i).Entry = Boolean.FalseString
                         scanData.SubjectSettingList(i).ClearData()
-                        scanData.SubjectSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Invalid
+                        scanData.SubjectSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
             Next
 
@@ -195,7 +195,7 @@ Namespace MainControl
                         scanData.ContentSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                     Case 2
                         scanData.ContentSettingList(i).ClearData()
-                        scanData.ContentSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Invalid
+                        scanData.ContentSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
             Next
 
@@ -205,7 +205,7 @@ Namespace MainControl
                         scanData.PrefixSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                     Case 2
                         scanData.PrefixSettingList(i).ClearData()
-                        scanData.PrefixSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Invalid
+                        scanData.PrefixSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
             Next
 
@@ -215,7 +215,7 @@ Namespace MainControl
                         scanData.SuffixSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                     Case 2
                         scanData.SuffixSettingList(i).ClearData()
-                        scanData.SuffixSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Invalid
+                        scanData.SuffixSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
             Next
             ' This only drops the local reference. The scan lists stay on the device.
@@ -334,7 +334,7 @@ Namespace MainControl
 
                         ' Only users still flagged New get a private box. This must run before the
                         ' loop below, which turns New into Modified.
-                        If uf = Device.Common.CEnumDefine.EEditFlag.New Then
+                        If uf = Device.Common.CEnumDefine.EEditFlag.Appended Then
                             Dim newBoxInfo As Device.Box.CBoxInfo = New Device.Box.CBoxInfo
                             If _BoxNameToUserName Then
                                 newBoxInfo.ComInf.BoxName = _Device.DeviceData.Authentication.UserCollection.Item(i).AuthUserSetting.UserName
@@ -361,7 +361,7 @@ Namespace MainControl
                 Dim userInfo As Device.UserAuth.CUserInfo = _Device.DeviceData.Authentication.UserCollection.Item(i)
                 userEditFlag = userInfo.EditFlag
                 Select Case userEditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.Original, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.New
+                    Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Appended
                         userInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
 
                         If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.IsBiometric Then
@@ -441,7 +441,7 @@ Namespace MainControl
 
                 CTrackEditFlag = Track.EditFlag
                 Select Case CTrackEditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.Original, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.New
+                    Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Appended
                         Track.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                     Case Else
                 End Select
@@ -516,7 +516,7 @@ Namespace MainControl
                     Case 2
                         abbr = New Device.Address.CAbbr
                         abbr.AbbrNo = _Device.DeviceDataVLAN.Address.AbbrCollection(i).AbbrNo
-                        abbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Invalid
+                        abbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
                 _Device.DeviceDataVLAN.Address.AbbrCollection(i) = abbr
             Next
@@ -529,7 +529,7 @@ Namespace MainControl
                     Case 2
                         groupAbbr = New Device.Address.CGroupAbbr
                         groupAbbr.GroupAbbrNo = _Device.DeviceDataVLAN.Address.GroupAbbrCollection(i).GroupAbbrNo
-                        groupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Invalid
+                        groupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
                 _Device.DeviceDataVLAN.Address.GroupAbbrCollection(i) = groupAbbr
             Next
@@ -543,7 +543,7 @@ Namespace MainControl
                     Case 2
                         proKey = New Device.Address.CProgramKey
                         proKey.KeyNo = _Device.DeviceDataVLAN.Address.ProgramKeyCollection(i).KeyNo
-                        proKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Invalid
+                        proKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
                 _Device.DeviceDataVLAN.Address.ProgramKeyCollection(i) = proKey
             Next
@@ -556,7 +556,7 @@ Namespace MainControl
                     Case 2
                         Page = New Device.Address.Parameter.CProgramPageName
                         Page.Index = _Device.DeviceDataVLAN.Address.ProgramPageNameInf.ProgramPageNameList(i).Index
-                        Page.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Invalid
+                        Page.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
                 _Device.DeviceDataVLAN.Address.ProgramPageNameInf.ProgramPageNameList(i) = Page
             Next
@@ -645,7 +645,7 @@ Namespace MainControl
                     For i As Integer = 0 To _Device.DeviceDataVLAN.Authentication.UserCollection.Count - 1
                         uf = _Device.DeviceDataVLAN.Authentication.UserCollection.Item(i).EditFlag
 
-                        If uf = Device.Common.CEnumDefine.EEditFlag.New Then
+                        If uf = Device.Common.CEnumDefine.EEditFlag.Appended Then
                             Dim newBoxInfo As Device.Box.CBoxInfo = New Device.Box.CBoxInfo
                             If _BoxNameToUserName Then
                                 newBoxInfo.ComInf.BoxName = _Device.DeviceDataVLAN.Authentication.UserCollection.Item(i).AuthUserSetting.UserName
@@ -671,7 +671,7 @@ Namespace MainControl
                 Dim userInfo As Device.UserAuth.CUserInfo = _Device.DeviceDataVLAN.Authentication.UserCollection.Item(i)
                 userEditVLANFlag = userInfo.EditFlag
                 Select Case userEditVLANFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.Original, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.New
+                    Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Appended
                         userInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
 
                         If _Device.DeviceDataVLAN.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.IsBiometric Then
@@ -742,7 +742,7 @@ Namespace MainControl
 
                 CTrackVLANEditFlag = Track.EditFlag
                 Select Case CTrackVLANEditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.Original, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.New
+                    Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Appended
                         Track.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                     Case Else
                 End Select
@@ -766,9 +766,9 @@ Namespace MainControl
                         data = New Device.UserAuth.Parameter.CAuthenticationServerInfo
                         data.Index = _Device.DeviceData.Authentication.AuthSetting.ServerGroupSetting.AuthenticationServerInfoList(i).Index
                         data.IsEntryInfo = False
-                        data.EditFlag = Device.Common.CEnumDefine.EEditFlag.Invalid
+                        data.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                    Case Device.Common.CEnumDefine.EEditFlag.Original, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.New
+                    Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Appended
                         data.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                         data.IsEntryInfo = True
 
@@ -783,9 +783,9 @@ Namespace MainControl
                         data = New Device.UserAuth.Parameter.CServerGroupInfo
                         data.Index = _Device.DeviceData.Authentication.AuthSetting.ServerGroupSetting.ServerGroupInfoList(i).Index
                         data.IsEntryInfo = False
-                        data.EditFlag = Device.Common.CEnumDefine.EEditFlag.Invalid
+                        data.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                    Case Device.Common.CEnumDefine.EEditFlag.Original, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.New
+                    Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Appended
                         data.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                         data.IsEntryInfo = True
 
@@ -800,9 +800,9 @@ Namespace MainControl
                         data = New Device.UserAuth.Parameter.CIccServerGroupInfo
                         data.Index = _Device.DeviceData.Authentication.AuthSetting.ServerGroupSetting.IccServerGroupInfoList(i).Index
                         data.IsEntryInfo = False
-                        data.EditFlag = Device.Common.CEnumDefine.EEditFlag.Invalid
+                        data.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                    Case Device.Common.CEnumDefine.EEditFlag.Original, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.New
+                    Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Appended
                         data.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                         data.IsEntryInfo = True
 
@@ -817,9 +817,9 @@ Namespace MainControl
                         data = New Device.UserAuth.Parameter.CIccServerGroupServerInfo
                         data.Index = _Device.DeviceData.Authentication.AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList(i).Index
                         data.IsEntryInfo = False
-                        data.EditFlag = Device.Common.CEnumDefine.EEditFlag.Invalid
+                        data.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                    Case Device.Common.CEnumDefine.EEditFlag.Original, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.New
+                    Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Appended
                         data.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                         data.IsEntryInfo = True
 
@@ -834,9 +834,9 @@ Namespace MainControl
                         data = New Device.UserAuth.Parameter.CSimpleServerGroupInfo '15A-09 modif
                         data.Index = _Device.DeviceData.Authentication.AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList(i).Index
                         data.IsEntryInfo = False
-                        data.EditFlag = Device.Common.CEnumDefine.EEditFlag.Invalid
+                        data.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                    Case Device.Common.CEnumDefine.EEditFlag.Original, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.New
+                    Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Appended
                         data.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                         data.IsEntryInfo = True
 
@@ -851,9 +851,9 @@ Namespace MainControl
                         data = New Device.UserAuth.Parameter.CSimpleServerGroupServerInfo
                         data.Index = _Device.DeviceData.Authentication.AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList(i).Index
                         data.IsEntryInfo = False
-                        data.EditFlag = Device.Common.CEnumDefine.EEditFlag.Invalid
+                        data.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                    Case Device.Common.CEnumDefine.EEditFlag.Original, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.New
+                    Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Appended
                         data.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                         data.IsEntryInfo = True
 

@@ -148,7 +148,7 @@ Namespace MainControl
             Dim addressCount As Integer = deviceData.Address.AbbrCollection.Count - 1
             For addressIndex As Integer = 0 To addressCount
                 Dim addressEditFlg As CEnumDefine.EEditFlag = deviceData.Address.AbbrCollection(addressIndex).EditFlag
-                If addressEditFlg = CEnumDefine.EEditFlag.Create OrElse addressEditFlg = CEnumDefine.EEditFlag.Edit Then
+                If addressEditFlg = CEnumDefine.EEditFlag.Appended OrElse addressEditFlg = CEnumDefine.EEditFlag.Modified Then
                     CAddressSetting.UpdateSmbData(deviceData.Address.AbbrCollection(addressIndex).SendConfiguration.AddressInfo)
                 End If
             Next
@@ -156,12 +156,12 @@ Namespace MainControl
             Dim programKeyCount As Integer = deviceData.Address.ProgramKeyCollection.Count - 1
             For programKeyIndex As Integer = 0 To programKeyCount
                 Dim programKeyEditFlg As CEnumDefine.EEditFlag = deviceData.Address.ProgramKeyCollection(programKeyIndex).EditFlag
-                If programKeyEditFlg = CEnumDefine.EEditFlag.Create OrElse programKeyEditFlg = CEnumDefine.EEditFlag.Edit Then
+                If programKeyEditFlg = CEnumDefine.EEditFlag.Appended OrElse programKeyEditFlg = CEnumDefine.EEditFlag.Modified Then
                     CAddressSetting.UpdateSmbData(deviceData.Address.ProgramKeyCollection(programKeyIndex).SendConfiguration.AddressInfo)
                 End If
             Next
             '認証情報
-            If deviceData.Authentication.AuthSetting.EditFlag = CEnumDefine.EEditFlag.Edit Then
+            If deviceData.Authentication.AuthSetting.EditFlag = CEnumDefine.EEditFlag.Modified Then
                 CAuthSetting.UpdateSmbData(deviceData.Authentication.AuthSetting)
             End If
             '管理者設定
@@ -177,7 +177,7 @@ Namespace MainControl
             Dim addressCountVLAN As Integer = deviceDataVLAN.Address.AbbrCollection.Count - 1
             For addressIndexVLAN As Integer = 0 To addressCountVLAN
                 Dim addressEditFlgVLAN As CEnumDefine.EEditFlag = deviceDataVLAN.Address.AbbrCollection(addressIndexVLAN).EditFlag
-                If addressEditFlgVLAN = CEnumDefine.EEditFlag.Create OrElse addressEditFlgVLAN = CEnumDefine.EEditFlag.Edit Then
+                If addressEditFlgVLAN = CEnumDefine.EEditFlag.Appended OrElse addressEditFlgVLAN = CEnumDefine.EEditFlag.Modified Then
                     CAddressSetting.UpdateSmbData(deviceDataVLAN.Address.AbbrCollection(addressIndexVLAN).SendConfiguration.AddressInfo)
                 End If
             Next
@@ -185,12 +185,12 @@ Namespace MainControl
             Dim programKeyCountVLAN As Integer = deviceDataVLAN.Address.ProgramKeyCollection.Count - 1
             For programKeyIndexVLAN As Integer = 0 To programKeyCountVLAN
                 Dim programKeyEditFlgVLAN As CEnumDefine.EEditFlag = deviceDataVLAN.Address.ProgramKeyCollection(programKeyIndexVLAN).EditFlag
-                If programKeyEditFlgVLAN = CEnumDefine.EEditFlag.Create OrElse programKeyEditFlgVLAN = CEnumDefine.EEditFlag.Edit Then
+                If programKeyEditFlgVLAN = CEnumDefine.EEditFlag.Appended OrElse programKeyEditFlgVLAN = CEnumDefine.EEditFlag.Modified Then
                     CAddressSetting.UpdateSmbData(deviceDataVLAN.Address.ProgramKeyCollection(programKeyIndexVLAN).SendConfiguration.AddressInfo)
                 End If
             Next
             '認証情報
-            If deviceDataVLAN.Authentication.AuthSetting.EditFlag = CEnumDefine.EEditFlag.Edit Then
+            If deviceDataVLAN.Authentication.AuthSetting.EditFlag = CEnumDefine.EEditFlag.Modified Then
                 CAuthSetting.UpdateSmbData(deviceDataVLAN.Authentication.AuthSetting)
             End If
             deviceDataVLAN = Nothing

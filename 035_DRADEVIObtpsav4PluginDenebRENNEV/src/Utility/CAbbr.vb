@@ -135,7 +135,7 @@ Namespace Utility
                     ' first, so sharing it across entries carries no error over. An entry that
                     ' passes keeps its flag, so an existing Error flag is not reset here.
                     If .IsEntry AndAlso Not Validator(objAbbr, strErrorResource, sUseBoxID, devDate, IsPrefixSuffix) Then
-                        .EditFlag = CEnumDefine.EEditFlag.Error
+                        .EditFlag = CEnumDefine.EEditFlag.OnError
                     End If
                 End With
             Next
@@ -229,7 +229,7 @@ Namespace Utility
                     ' Only Add, None and Edit count as entries. Delete, Error, Unsupported and any
                     ' other flag count as empty. Example: 100 slots with 30 flagged Add, None or
                     ' Edit give 30 entries and 70 empty.
-                    Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.None, CEnumDefine.EEditFlag.Edit
+                    Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified
                         intEntryCount += 1
                 End Select
             Next objAbbr
@@ -334,8 +334,8 @@ Namespace Utility
                     ' the first free slot at or after the current start row. Once no free slot
                     ' remains, later source entries are skipped and the returned count is smaller
                     ' than objFromData.Count.
-                    If objToData(intToIndex).EditFlag = CEnumDefine.EEditFlag.Unsupported Then 'Enable
-                        objFromData(intFromIndex).EditFlag = DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Add
+                    If objToData(intToIndex).EditFlag = CEnumDefine.EEditFlag.NotRegistered Then 'Enable
+                        objFromData(intFromIndex).EditFlag = DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
                         objFromData(intFromIndex).AbbrNo = objToData(intToIndex).AbbrNo
                         ' The AbbrNo copied just above goes into the converted entry, so the
                         ' pasted entry keeps the target slot's number.
@@ -344,7 +344,7 @@ Namespace Utility
                         ' S/MIME expiry compare against the local clock. A failing entry is still
                         ' pasted and counted.
                         If Not Validator(objToData(intToIndex), strErrorResource, Boolean.TrueString, Now.ToString, IsPrefixSUffix) Then
-                            objToData(intToIndex).EditFlag = CEnumDefine.EEditFlag.Error
+                            objToData(intToIndex).EditFlag = CEnumDefine.EEditFlag.OnError
                         End If
                         ' Moving the start past the used slot fills each slot at most once and
                         ' keeps the source order. Example: start row 0, free slots 3 and 7, two
@@ -571,7 +571,7 @@ Namespace Utility
 
             ' An Unsupported entry, or an unchanged group type, returns OK without asking and
             ' without touching groups or program keys.
-            If objEditAbbr.EditFlag = CEnumDefine.EEditFlag.Unsupported Then
+            If objEditAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
                 Return DialogResult.OK
             End If
 
@@ -610,8 +610,8 @@ Namespace Utility
                                     .AbbrNoList.RemoveAt(idx)
                                     ' Only None is promoted to Edit; other flags such as Add or
                                     ' Error are kept.
-                                    If .EditFlag = CEnumDefine.EEditFlag.None Then
-                                        .EditFlag = CEnumDefine.EEditFlag.Edit
+                                    If .EditFlag = CEnumDefine.EEditFlag.Registered Then
+                                        .EditFlag = CEnumDefine.EEditFlag.Modified
                                     End If
                                     iAbbrNoCount -= 1
                                 End If
@@ -777,8 +777,8 @@ Namespace Utility
                 For intToIndex As Integer = intTmpEditStartRow To objToData.Count - 1
                     ' Uses the same free-slot rule as the v2 overload: Unsupported slots are
                     ' filled in order, and the search resumes after the last used slot.
-                    If objToData(intToIndex).EditFlag = CEnumDefine.EEditFlag.Unsupported Then 'Enable
-                        objFromData(intFromIndex).EditFlag = CEnumDefine.EEditFlag.Add
+                    If objToData(intToIndex).EditFlag = CEnumDefine.EEditFlag.NotRegistered Then 'Enable
+                        objFromData(intFromIndex).EditFlag = CEnumDefine.EEditFlag.Appended
                         objFromData(intFromIndex).AbbrNo = objToData(intToIndex).AbbrNo
                         ' The source entry is given the Add flag and the slot number before it is
                         ' placed in the slot, so the source object is changed as well.
@@ -821,7 +821,7 @@ Namespace Utility
                         ' An entry that fails validation is still pasted and counted, but it is
                         ' flagged Error.
                         If Not Validator(objToData(intToIndex), strErrorResource, Boolean.TrueString, Now.ToString, IsPrefixSuffix) Then
-                            objToData(intToIndex).EditFlag = CEnumDefine.EEditFlag.Error
+                            objToData(intToIndex).EditFlag = CEnumDefine.EEditFlag.OnError
                         End If
                         intTmpEditStartRow = intToIndex + 1
                         intPasteCount += 1
@@ -840,7 +840,7 @@ Namespace Utility
                 Select Case objAbbr.EditFlag
                     ' Unlike DataCount, Delete counts as an entry here. Example: 100 slots, 30
                     ' flagged Add, None or Edit and 5 flagged Delete return 65.
-                    Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.None, CEnumDefine.EEditFlag.Delete, CEnumDefine.EEditFlag.Edit
+                    Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.Modified
                         iEntryCount += 1
                 End Select
             Next

@@ -28,7 +28,7 @@ Namespace Utility
             ' neither the entry nor strErrorResource is touched, so the caller's previous text
             ' stays.
             If (Not Define.Validater.Execute(objUserInfo)) Then
-                objUserInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag._ERROR
+                objUserInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnError
                 ' The error resource is built from the status and format pattern that
                 ' Define.Validater exposes after Execute returns False.
                 strErrorResource = CValidateError.ToResource(

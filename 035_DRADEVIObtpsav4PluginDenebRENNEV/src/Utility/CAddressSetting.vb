@@ -27,19 +27,19 @@ Namespace Utility
                     ' flag depends on whether the original already held an entry here: UPDATE if
                     ' it did, INSERT if it did not.
                     If objAbbrOriginalCollection.Item(nCnt).IsEntry Then
-                        objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.S_UPDATE
+                        objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                     Else
-                        objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.S_INSERT
+                        objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                     End If
                 ElseIf objAbbr.IsEntry Then
                     objAbbr.SetDefault(False)
                     Select Case objAbbr.EditFlag
                         ' An entry still marked for deletion is reset and re-added, so it becomes
                         ' INSERT. Any other existing entry becomes UPDATE.
-                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.S_DELETE
-                            objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.S_INSERT
+                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                            objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                         Case Else
-                            objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.S_UPDATE
+                            objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                     End Select
                 End If
                 objAbbr = Nothing
@@ -57,17 +57,17 @@ Namespace Utility
                     objGroupAbbr.SetDefault(False)
                     ' Group entries follow the same index pairing and flag rule as speed dials.
                     If objGroupAbbrOriginalCollection.Item(nCnt).IsEntry Then
-                        objGroupAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.S_UPDATE
+                        objGroupAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                     Else
-                        objGroupAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.S_INSERT
+                        objGroupAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                     End If
                 ElseIf objGroupAbbr.IsEntry Then
                     objGroupAbbr.SetDefault(False)
                     Select Case objGroupAbbr.EditFlag
-                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.S_DELETE
-                            objGroupAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.S_INSERT
+                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                            objGroupAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                         Case Else
-                            objGroupAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.S_UPDATE
+                            objGroupAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                     End Select
                 End If
                 objGroupAbbr = Nothing
@@ -83,17 +83,17 @@ Namespace Utility
                     objProgramKey.SetDefault(False)
                     ' Program keys follow the same index pairing and flag rule as speed dials.
                     If objProgramKeyOriginalCollection.Item(nCnt).IsEntry Then
-                        objProgramKey.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.S_UPDATE
+                        objProgramKey.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                     Else
-                        objProgramKey.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.S_INSERT
+                        objProgramKey.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                     End If
                 ElseIf objProgramKey.IsEntry Then
                     objProgramKey.SetDefault(False)
                     Select Case objProgramKey.EditFlag
-                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.S_DELETE
-                            objProgramKey.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.S_INSERT
+                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                            objProgramKey.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                         Case Else
-                            objProgramKey.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.S_UPDATE
+                            objProgramKey.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                     End Select
                 End If
                 objProgramKey = Nothing

@@ -134,9 +134,9 @@ Namespace Utility
             'Get pool Index of CSimpleServerGroupServerInfo
             For Each objSimpleServerGroupServerInfo As v4.DataObjectV71.Device.UserAuth.Parameter.CSimpleServerGroupServerInfo In objDevice.DeviceDataB02.Authentication.AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList
                 Select Case objSimpleServerGroupServerInfo.EditFlag
-                    Case v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EF_None, _
-                    v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EF_Change, _
-                    v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EF_Duplication
+                    Case v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                    v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                    v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                         ' Indexes are kept as strings. Remove below drops only the first match, so
                         ' an index held by two server entries would still be offered once.
                         objSimpleServerGroupInfoIndexScList.Add(objSimpleServerGroupServerInfo.Index)
@@ -151,9 +151,9 @@ Namespace Utility
                 Else : Select Case SimpleServerGroupInfo.EditFlag
                         ' Groups marked with any other flag, including EF_Error, reserve nothing,
                         ' so their servers are offered again.
-                        Case v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EF_None, _
-                        v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EF_Change, _
-                        v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EF_Duplication
+                        Case v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                        v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                        v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                             'ServerSelect1
                             If objSimpleServerGroupInfoIndexScList.Contains(SimpleServerGroupInfo.ServerSelect1) Then
                                 objSimpleServerGroupInfoIndexScList.Remove(SimpleServerGroupInfo.ServerSelect1)
@@ -216,9 +216,9 @@ Namespace Utility
             For Each objServerGroupInfo As v4.DataObjectV71.Device.UserAuth.Parameter.CServerGroupInfo In objDevice.DeviceDataB02.Authentication.AuthSetting.ServerGroupSetting.ServerGroupInfoList
                 ' Only entries flagged EF_None, EF_Change or EF_Duplication are offered.
                 Select Case objServerGroupInfo.EditFlag
-                    Case v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EF_None, _
-                        v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EF_Change, _
-                        v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EF_Duplication
+                    Case v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                        v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                        v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                         objServerGroupInfoIndexScList.Add(objServerGroupInfo.Index)
                 End Select
             Next
@@ -277,7 +277,7 @@ Namespace Utility
                 ' EF_Error also takes this group out of the live set, so
                 ' CreateServerSelectItemList stops reserving its servers and offers them to other
                 ' groups.
-                objAuthSimpleServerGroupInfo.EditFlag = v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EF_Error
+                objAuthSimpleServerGroupInfo.EditFlag = v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnError
                 strErrorResource = "ValidateError_ServerGroupNameDuplicated"
 
                 Validater.ErrorItem_AUTH_SETTING_AUTHENTICATION_SIMPLE_SERVER_GROUP_INFO = Fixed.AUTH_SETTING_AUTHENTICATION_SIMPLE_SERVER_GROUP_INFO.ServerGroupName
@@ -294,7 +294,7 @@ Namespace Utility
             ElseIf objAuthSimpleServerGroupInfo.ServerSelect1.Equals(objAuthSimpleServerGroupInfo.ServerSelect2) Then
                 ' ServerSelect1 is known to be non-empty here. Choices are compared as strings, so
                 ' "2" and "2" fail while "2" and "0" pass.
-                objAuthSimpleServerGroupInfo.EditFlag = v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EF_Error
+                objAuthSimpleServerGroupInfo.EditFlag = v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnError
                 strErrorResource = "ValidateError_BothServerSelectionDuplicated"
 
                 Validater.ErrorItem_AUTH_SETTING_AUTHENTICATION_SIMPLE_SERVER_GROUP_INFO = Fixed.AUTH_SETTING_AUTHENTICATION_SIMPLE_SERVER_GROUP_INFO.ServerSelect2

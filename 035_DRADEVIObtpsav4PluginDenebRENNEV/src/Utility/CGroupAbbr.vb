@@ -74,7 +74,7 @@ Namespace Utility
             For Each objGroupAbbr As Address.CGroupAbbr In objGroupAbbrCollection
 
                 Select Case objGroupAbbr.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.None, Device.Common.CEnumDefine.EEditFlag.Add, Device.Common.CEnumDefine.EEditFlag.Modify
+                    Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Modified
                         intEntryCount += 1
                 End Select
 
@@ -148,16 +148,16 @@ Namespace Utility
                     If blnIsEdit Then
                         With objGroupAbbr
                             If .AbbrNoList.Count > 0 Then
-                                .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modify
+                                .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                             Else
                                 ' Captured before SetDefault, so the choice between Empty and
                                 ' Delete uses the flag the group had before the reset.
                                 Dim status As Device.Common.CEnumDefine.EEditFlag = objGroupAbbr.EditFlag
                                 .SetDefault(False)
-                                If status = Device.Common.CEnumDefine.EEditFlag.Add Then
-                                    .EditFlag = Device.Common.CEnumDefine.EEditFlag.Empty
+                                If status = Device.Common.CEnumDefine.EEditFlag.Appended Then
+                                    .EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                                 Else
-                                    .EditFlag = Device.Common.CEnumDefine.EEditFlag.Delete
+                                    .EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The members are already gone at this point, so only entries
                                     ' whose destination is GroupAbbr are checked.
                                     If CGroupAbbr.IsLinkToTsi(TsiList, objGroupAbbr, False) Then
@@ -278,7 +278,7 @@ Namespace Utility
                                    ByVal objProgramKeyCollection As Address.CProgramKeyCollection, _
                                    ByVal objParameterInfo As GUI.CParameterInfo) As Windows.Forms.DialogResult
 
-            If objEditGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Empty Then
+            If objEditGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                 Return Windows.Forms.DialogResult.OK
             ElseIf objEditGroupAbbr.WhatIsMySendGroup = objOriginalGroupAbbr.WhatIsMySendGroup Then
                 Return Windows.Forms.DialogResult.OK
@@ -325,12 +325,12 @@ Namespace Utility
             With objGroupAbbr
 
                 Select Case .EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.Modify, Device.Common.CEnumDefine.EEditFlag.None
-                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Delete
-                    Case Device.Common.CEnumDefine.EEditFlag.Add
-                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Empty
-                    Case Device.Common.CEnumDefine.EEditFlag.Error_None, Device.Common.CEnumDefine.EEditFlag.Error_Modify
-                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Empty
+                    Case Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Registered
+                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Case Device.Common.CEnumDefine.EEditFlag.Appended
+                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Case Device.Common.CEnumDefine.EEditFlag.ErrorRegist, Device.Common.CEnumDefine.EEditFlag.ErrorModify
+                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
 
                 .SetDefault(False)

@@ -51,7 +51,7 @@ Public Class CTrack
 
         ' パラメータチェック(if-then-elseネストを深くすると可読性が低くなるのでしない)
         If Not Define.Validater.Execute(objAuthSetting, objTrackInfo.TrackSetting) Then
-            objTrackInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Error
+            objTrackInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnError
             strErrorResource = CValidateError.ToResource(Define.Validater.ErrorStatus, Define.Validater.ErrorFormatPatternValue)
             Return False
         End If
@@ -60,7 +60,7 @@ Public Class CTrack
         If Not SecurityValidator(objTrackInfo, objSecurity) Then
             ' Marks the password item as the error field for the caller.
             Define.Validater.ErrorItem_TRACK_SETTING = Define.Constant.Fixed.TRACK_SETTING.TrackPassword ' パスワード
-            objTrackInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Error
+            objTrackInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnError
             strErrorResource = "Error_PasswordAgreement_Variable"
             Return False
         End If
@@ -69,7 +69,7 @@ Public Class CTrack
         If IsDuplicate(objTrackInfo, intListIndex, objTrackCollection, objAuthSetting.TrackMode.TrackType) Then
             ' Duplicates get their own flag rather than Error, and the field reported depends on
             ' which value identifies a record in the current TrackType.
-            objTrackInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Duplicate
+            objTrackInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             If objAuthSetting.TrackMode.TrackType = "Password" Then
                 Define.Validater.ErrorItem_TRACK_SETTING = Define.Constant.Fixed.TRACK_SETTING.TrackPassword  ' パスワード
                 strErrorResource = "ValidateError_PasswordDuplicated"
@@ -103,7 +103,7 @@ Public Class CTrack
         For Each objTrackinfo As DataObjectV71.Device.UserAuth.CTrackInfo In objTrackCollection
             ' Only newly added records are defaulted and validated; existing ones keep their
             ' state.
-            If objTrackinfo.EditFlag = EEditFlag.Add Then
+            If objTrackinfo.EditFlag = EEditFlag.Appended Then
                 If Not objTrackinfo Is Nothing Then
                     InitLimitValue(objTrackinfo.TrackSetting, IsMonochrome)
                 End If
@@ -139,17 +139,17 @@ Public Class CTrack
                 End If
                 ' Discarded rows are not validated and keep their flag; rows that fail keep the
                 ' Error or Duplicate flag set by Validator.
-                If .Item(intListIndex).EditFlag <> DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Discard _
+                If .Item(intListIndex).EditFlag <> DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted _
                         AndAlso Validator(objAuthSetting, objSecurity, .Item(intListIndex), intListIndex, objTrackCollection, strErrorResource) Then
                     ' Rows past the end of the original list are new; rows within it are compared
                     ' with the original at the same index, so positions of existing rows must
                     ' match the original collection.
                     If intListIndex > objOriginalTrackCollection.Count - 1 Then
-                        .Item(intListIndex).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add
+                        .Item(intListIndex).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                     ElseIf .Item(intListIndex).Equals(objOriginalTrackCollection.Item(intListIndex)) = True Then
-                        .Item(intListIndex).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
+                        .Item(intListIndex).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                     Else
-                        .Item(intListIndex).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modify
+                        .Item(intListIndex).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
                 End If
             Next
@@ -349,7 +349,7 @@ Public Class CTrack
                 ' インスタンス生成
                 objRecord = New DataObjectV71.Device.UserAuth.CTrackInfo()
                 ' Every converted record is a new addition for the device.
-                objRecord.EditFlag = EEditFlag.Add
+                objRecord.EditFlag = EEditFlag.Appended
 
                 ' データコピー
                 ' Track設定情報
@@ -397,7 +397,7 @@ Public Class CTrack
         For i = 0 To objFromData.Count - 1
             ' Unlike the other overload, no new record is created: each source entry is flagged
             ' and changed in place and then added to objToData.
-            objFromData.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add
+            objFromData.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
 
             With objFromData.Item(i)
                 ' With enable init the permissions are opened and custom patterns turned off;

@@ -60,7 +60,7 @@ Namespace Utility
             ' is built from them.
             If Validater.Execute(objUserInfo.AuthUserSetting) = False Then
                 ' The row is flagged before returning.
-                objUserInfo.EditFlag = CEnumDefine.EEditFlag.ERROR_STATE
+                objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnError
                 ' The message comes from Validater's status.
                 strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
                 Return False
@@ -72,7 +72,7 @@ Namespace Utility
                     ' card-plus-PIN action, or biometric authentication with the one-to-many PIN
                     ' action below. In every other mode the PIN is not checked at all.
                     If objUserInfo.AuthUserSetting.PINCode.Equals("") = True OrElse objUserInfo.AuthUserSetting.PINCode.Equals(String.Empty) = True OrElse objUserInfo.AuthUserSetting.PINCode = Nothing Then
-                        objUserInfo.EditFlag = CEnumDefine.EEditFlag.ERROR_STATE
+                        objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnError
                         ' Status and item set before the message.
                         Validater.ErrorStatus = Constant.Fixed.ERR_STATUS.Necessary
                         Validater.ErrorItem_AUTH_USER_SETTING = Constant.Fixed.AUTH_USER_SETTING.PINCode
@@ -87,7 +87,7 @@ Namespace Utility
                         ' such as an 11-digit PIN, fails here as Numeric before the length check
                         ' runs.
                         If Integer.TryParse(PinCode, nPinCode) = False Then
-                            objUserInfo.EditFlag = CEnumDefine.EEditFlag.ERROR_STATE
+                            objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnError
                             ' Status and item set before the message.
                             Validater.ErrorStatus = Constant.Fixed.ERR_STATUS.Numeric
                             Validater.ErrorItem_AUTH_USER_SETTING = Constant.Fixed.AUTH_USER_SETTING.PINCode
@@ -100,7 +100,7 @@ Namespace Utility
                         ' "4", the PIN "0123" passes (length "4") and "123" fails with
                         ' StrFixLength.
                         If objDeviceInfo.CardAuthSetting.PinCodeDigit.Equals(objUserInfo.AuthUserSetting.PINCode.Length.ToString()) = False Then
-                            objUserInfo.EditFlag = CEnumDefine.EEditFlag.ERROR_STATE
+                            objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnError
                             ' Status and item set before the message.
                             Validater.ErrorStatus = Constant.Fixed.ERR_STATUS.StrFixLength
                             Validater.ErrorItem_AUTH_USER_SETTING = Constant.Fixed.AUTH_USER_SETTING.PINCode
@@ -113,7 +113,7 @@ Namespace Utility
                 ' Same PIN rules as for cards.
                 If objDeviceInfo.BiometricAuthSetting.BioActionSetting = "OneOnMultiPINCodeAuth" Then
                     If objUserInfo.AuthUserSetting.PINCode.Equals("") = True OrElse objUserInfo.AuthUserSetting.PINCode.Equals(String.Empty) = True OrElse objUserInfo.AuthUserSetting.PINCode = Nothing Then
-                        objUserInfo.EditFlag = CEnumDefine.EEditFlag.ERROR_STATE
+                        objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnError
                         Validater.ErrorStatus = Constant.Fixed.ERR_STATUS.Necessary
                         Validater.ErrorItem_AUTH_USER_SETTING = Constant.Fixed.AUTH_USER_SETTING.PINCode
                         strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
@@ -123,7 +123,7 @@ Namespace Utility
                         Dim PinCode As String = objUserInfo.AuthUserSetting.PINCode
                         Dim nPinCode As Integer = 0
                         If Integer.TryParse(PinCode, nPinCode) = False Then
-                            objUserInfo.EditFlag = CEnumDefine.EEditFlag.ERROR_STATE
+                            objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnError
                             Validater.ErrorStatus = Constant.Fixed.ERR_STATUS.Numeric
                             Validater.ErrorItem_AUTH_USER_SETTING = Constant.Fixed.AUTH_USER_SETTING.PINCode
                             strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
@@ -132,7 +132,7 @@ Namespace Utility
 
                         ' Same length rule as for cards.
                         If objDeviceInfo.BiometricAuthSetting.PinCodeDigit.Equals(objUserInfo.AuthUserSetting.PINCode.Length.ToString()) = False Then
-                            objUserInfo.EditFlag = CEnumDefine.EEditFlag.ERROR_STATE
+                            objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnError
                             Validater.ErrorStatus = Constant.Fixed.ERR_STATUS.StrFixLength
                             Validater.ErrorItem_AUTH_USER_SETTING = Constant.Fixed.AUTH_USER_SETTING.PINCode
                             strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
@@ -149,7 +149,7 @@ Namespace Utility
                 If SecurityValidator(objUserInfo, objSecurity) = False Then
                     ' The password item is reported.
                     Validater.ErrorItem_AUTH_USER_SETTING = Constant.Fixed.AUTH_USER_SETTING.Password
-                    objUserInfo.EditFlag = CEnumDefine.EEditFlag.ERROR_STATE
+                    objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnError
                     ' A fixed message resource is used.
                     strErrorResource = "Error_PasswordAgreement_Variable"
                     Return False
@@ -178,7 +178,7 @@ Namespace Utility
                         Next
                         ' No department with that name exists, so the row is flagged.
                         If blnFind = False Then
-                            objUserInfo.EditFlag = CEnumDefine.EEditFlag.ERROR_STATE
+                            objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnError
                             ' A fixed message resource is used.
                             strErrorResource = "ValidateError_TrackNameNoEntry"
                             Return False
@@ -230,7 +230,7 @@ Namespace Utility
             If objUserInfo.AuthUserSetting.ServerName.Equals("") = True _
                 AndAlso Array.BinarySearch(strArray, objUserInfo.AuthUserSetting.UserName) > -1 Then
                 ' A duplicate name gets its own flag value, distinct from ERROR_STATE.
-                objUserInfo.EditFlag = CEnumDefine.EEditFlag.ERROR_STATE_DUPLICATED
+                objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnErrorDuplicate
                 ' A fixed message resource is used.
                 strErrorResource = "ValidateError_UserNameDuplicated"
                 Return False
@@ -425,7 +425,7 @@ Namespace Utility
             For Each objUserInfo As DataObjectV71.Device.UserAuth.CUserInfo In objUserCollection
                 ' Only rows marked INSERT are normalised and validated; other rows are passed over
                 ' but still advance the index.
-                If objUserInfo.EditFlag = CEnumDefine.EEditFlag.INSERT Then
+                If objUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     ' A Nothing row is not normalised.
                     If Not objUserInfo Is Nothing Then
                         InitLimitValue(objUserInfo.AuthUserSetting, IsMonochrome)
@@ -503,7 +503,7 @@ Namespace Utility
                     ' DELETE rows still get their limit values normalised above but are neither
                     ' validated nor reclassified. Rows that fail Validator keep the error flag
                     ' Validator set and are not reclassified.
-                    If .Item(intListIndex).EditFlag <> CEnumDefine.EEditFlag.DELETE Then
+                    If .Item(intListIndex).EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                         '確定処理（必須チェック）を行う
                         If Validator(.Item(intListIndex), objSecurity, objAuthSetting, intListIndex, objUserCollection, objTrackCollection, blnDoTrackSetting, strErrorResource, objDeviceInfo) = True Then
                             ' New versus changed is decided by position. Rows at an index past the
@@ -513,15 +513,15 @@ Namespace Utility
                             ' their order for this to hold.
                             If intListIndex > objOriginalUserCollection.Count - 1 Then
                                 '新規
-                                .Item(intListIndex).EditFlag = CEnumDefine.EEditFlag.INSERT
+                                .Item(intListIndex).EditFlag = CEnumDefine.EEditFlag.Appended
                             Else
                                 ' Compared with the original row at the same index.
                                 If .Item(intListIndex).Equals(objOriginalUserCollection.Item(intListIndex)) Then
                                     '変更なし
-                                    .Item(intListIndex).EditFlag = CEnumDefine.EEditFlag.NO_CHANGE
+                                    .Item(intListIndex).EditFlag = CEnumDefine.EEditFlag.Registered
                                 Else
                                     '更新
-                                    .Item(intListIndex).EditFlag = CEnumDefine.EEditFlag.UPDATE
+                                    .Item(intListIndex).EditFlag = CEnumDefine.EEditFlag.Modified
                                 End If
 
                             End If
@@ -743,7 +743,7 @@ Namespace Utility
                 ' Source rows are changed in place (flag, reference groups, permissions or
                 ' counters, department, biometric data) before being added to objToData. The
                 ' return value is always objFromData.Count.
-                objFromData.Item(nListIndex).EditFlag = CEnumDefine.EEditFlag.INSERT
+                objFromData.Item(nListIndex).EditFlag = CEnumDefine.EEditFlag.Appended
                 ' Reference groups are filled if empty.
                 InitReferGroupList(objFromData.Item(nListIndex))
                 ' With blnDoEnableInit the print, send and function permissions are all switched

@@ -79,9 +79,9 @@ Public Class UCtlIconListAddress
             ' Edit state is checked before send mode. A deleted entry shows the delete icon
             ' whatever its mode, and a new entry shows no-entry.
             Select Case .EditFlag
-                Case CEnumDefine.EEditFlag.DELETE
+                Case CEnumDefine.EEditFlag.Deleted
                     GetImageIndex = UCtlIconListAddress.IMAGE_INDEX_DELETE
-                Case CEnumDefine.EEditFlag.NEWDATA
+                Case CEnumDefine.EEditFlag.Appended
                     GetImageIndex = UCtlIconListAddress.IMAGE_INDEX_NO_ENTRY
                 Case Else
                     Select Case .WhatIsMySendMode
@@ -138,9 +138,9 @@ Public Class UCtlIconListAddress
 
         With objGroupAbbr
             Select Case .EditFlag
-                Case CEnumDefine.EEditFlag.DELETE
+                Case CEnumDefine.EEditFlag.Deleted
                     GetImageIndex = UCtlIconListAddress.IMAGE_INDEX_DELETE
-                Case CEnumDefine.EEditFlag.NEWDATA
+                Case CEnumDefine.EEditFlag.Appended
                     GetImageIndex = UCtlIconListAddress.IMAGE_INDEX_NO_ENTRY
                 Case Else
                     ' Any flag other than DELETE or NEWDATA lands here and shows index 8.
@@ -158,9 +158,9 @@ Public Class UCtlIconListAddress
 
         With objProgramKey
             Select Case .EditFlag
-                Case CEnumDefine.EEditFlag.DELETE
+                Case CEnumDefine.EEditFlag.Deleted
                     GetImageIndex = UCtlIconListAddress.IMAGE_INDEX_DELETE
-                Case CEnumDefine.EEditFlag.NEWDATA
+                Case CEnumDefine.EEditFlag.Appended
                     GetImageIndex = UCtlIconListAddress.IMAGE_INDEX_NO_ENTRY
                 Case Else
                     Select Case .WhatIsMySendMode

@@ -49,9 +49,9 @@ Public Class UCtlIconListAuth
         Dim rtn As Integer = IMAGE_INDEX_NO_ENTRY
 
         Select Case objTrackInfo.EditFlag
-            Case Device.Common.CEnumDefine.EEditFlag.Delete
+            Case Device.Common.CEnumDefine.EEditFlag.Deleted
                 rtn = IMAGE_INDEX_DELETE
-            Case Device.Common.CEnumDefine.EEditFlag.None
+            Case Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 rtn = IMAGE_INDEX_NO_ENTRY
             ' Every flag other than Delete and None, All included, shows the track icon.
             Case Else
@@ -66,9 +66,9 @@ Public Class UCtlIconListAuth
         Dim rtn As Integer = IMAGE_INDEX_NO_ENTRY
 
         Select Case objUserInfo.EditFlag
-            Case Device.Common.CEnumDefine.EEditFlag.Delete
+            Case Device.Common.CEnumDefine.EEditFlag.Deleted
                 rtn = IMAGE_INDEX_DELETE
-            Case Device.Common.CEnumDefine.EEditFlag.None
+            Case Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 rtn = IMAGE_INDEX_NO_ENTRY
             Case Else
                 rtn = IMAGE_INDEX_User
@@ -87,9 +87,9 @@ Public Class UCtlIconListAuth
 
         With objAuthenticationServerInfo
             Select Case .EditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.Delete
+                Case Device.Common.CEnumDefine.EEditFlag.Deleted
                     rtn = IMAGE_INDEX_DELETE
-                Case Device.Common.CEnumDefine.EEditFlag.None
+                Case Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     rtn = IMAGE_INDEX_NO_ENTRY
                 Case Else
                     Select Case .WhatIsMyServerType
@@ -117,10 +117,10 @@ Public Class UCtlIconListAuth
         Dim rtn As Integer = IMAGE_INDEX_NO_ENTRY
 
         Select Case objAddressRangeInfo.EditFlag
-            Case Device.Common.CEnumDefine.EEditFlag.Delete
+            Case Device.Common.CEnumDefine.EEditFlag.Deleted
                 rtn = IMAGE_INDEX_DELETE
             ' Unlike tracks and users, All is treated like None here and shows no icon.
-            Case Device.Common.CEnumDefine.EEditFlag.None, Device.Common.CEnumDefine.EEditFlag.All
+            Case Device.Common.CEnumDefine.EEditFlag.NotRegistered, Device.Common.CEnumDefine.EEditFlag.All
                 rtn = IMAGE_INDEX_NO_ENTRY
             Case Else
                 rtn = IMAGE_INDEX_PacketFiltering
@@ -143,9 +143,9 @@ Public Class UCtlIconListAuth
         Dim rtn As Integer = IMAGE_INDEX_NO_ENTRY
 
         Select Case objEditFlag
-            Case Device.Common.CEnumDefine.EEditFlag.Delete
+            Case Device.Common.CEnumDefine.EEditFlag.Deleted
                 rtn = IMAGE_INDEX_DELETE
-            Case Device.Common.CEnumDefine.EEditFlag.None, Device.Common.CEnumDefine.EEditFlag.All
+            Case Device.Common.CEnumDefine.EEditFlag.NotRegistered, Device.Common.CEnumDefine.EEditFlag.All
                 rtn = IMAGE_INDEX_NO_ENTRY
             Case Else
                 rtn = IMAGE_INDEX_PacketFiltering
