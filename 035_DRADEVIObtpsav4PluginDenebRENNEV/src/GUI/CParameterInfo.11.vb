@@ -10,6 +10,7 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Utility
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.UserComponent
+Imports CAuthSetting = DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CAuthSetting
 Namespace GUI
 Partial Public Class CParameterInfo
 

@@ -13,10 +13,10 @@ Namespace Utility
         Public Const SUBITEM_NUMBER As Integer = 1
         Public Const SUBITEM_NAME As Integer = 2
         Public Const SUBITEM_SERVER_TYPE As Integer = 3
-        Public Shared Function IsEdited(ByVal objServerSetting As CAuthSetting) As Boolean
+        Public Shared Function IsEdited(ByVal objServerSetting As DataObjectV71.Device.UserAuth.CAuthSetting) As Boolean
             Return objServerSetting.IsServerEdited()
         End Function
-        Public Shared Function IsError(ByVal objServerSetting As CAuthSetting) As Boolean
+        Public Shared Function IsError(ByVal objServerSetting As DataObjectV71.Device.UserAuth.CAuthSetting) As Boolean
             Return objServerSetting.IsServerError()
         End Function
         ''' <summary>
