@@ -77,7 +77,7 @@ Namespace GUI.Main.Controls
                 With .ImportLimitSetting
                     ' Select mode hands the caller's start and selection row counts to the import,
                     ' which may answer with Append or Select in LimitListSelect.
-                    .Limit = Constant.Fixed.ELimit.Select
+                    .Limit = Constant.Fixed.ELimit.LIST_SELECT
 
                     ' 選択リスト
                     .ListStartRowCount = intListStartRowCount
@@ -87,7 +87,7 @@ Namespace GUI.Main.Controls
                 '----------------------------------------------------------------------------
                 ' 取込項目
                 '----------------------------------------------------------------------------
-                .ImportItem = Constant.Fixed.EImportItem.Abbr
+                .ImportItem = Constant.Fixed.EImportItem.ABBR
 
                 '----------------------------------------------------------------------------
                 ' 短縮(E-Mail/iFax),短縮(Fax),短縮(FTP),短縮(SMB)
@@ -134,20 +134,20 @@ Namespace GUI.Main.Controls
             ' keys without touching the destination.
             Select Case objController.Result.Status
 
-                Case Constant.Fixed.EStatus.Successful
+                Case Constant.Fixed.EStatus.OK
 
                     '----------------------------------------------------------------------------
                     ' データ取り込み先を設定
                     '----------------------------------------------------------------------------
                     Select Case objController.Result.LimitListSelect
 
-                        ' Append writes from row 0, and Select writes from the row the caller
+                        ' START_ROW writes from row 0, and SELECT_ROW writes from the row the caller
                         ' passed in intSelectRow. Any other LimitListSelect value leaves
                         ' intStartRow at its Integer default of 0.
-                        Case Constant.Fixed.ELimitListSelect.Append
+                        Case Constant.Fixed.ELimitListSelect.START_ROW
                             intStartRow = 0
 
-                        Case Constant.Fixed.ELimitListSelect.Select
+                        Case Constant.Fixed.ELimitListSelect.SELECT_ROW
                             intStartRow = intSelectRow
 
                     End Select
@@ -171,11 +171,11 @@ Namespace GUI.Main.Controls
 
                     End If
 
-                Case Constant.Fixed.EStatus.Failed
+                Case Constant.Fixed.EStatus.NONE
                     strResult = "Message_FailedDataLoad"
                 ' Cancel has its own key, so the caller can tell a user cancellation apart from a
                 ' failed load.
-                Case Constant.Fixed.EStatus.Cancel
+                Case Constant.Fixed.EStatus.CANCEL
                     strResult = "Message_CancelDataLoad"
 
             End Select
@@ -211,7 +211,7 @@ Namespace GUI.Main.Controls
                 With .ImportLimitSetting
                     ' Tracks are always imported in append mode, so imported rows are only added
                     ' to existing tracks.
-                    .Limit = Constant.Fixed.ELimit.Append                                               ' 追加モード
+                    .Limit = Constant.Fixed.ELimit.LIMIT_YES                                               ' 追加モード
                     ' The number of free track slots on the destination is passed as the maximum
                     ' row count. With 5 free slots, 5 is passed, and with no free slots, 0 is
                     ' passed.
@@ -221,7 +221,7 @@ Namespace GUI.Main.Controls
                 '----------------------------------------------------------------------------
                 ' 取込項目
                 '----------------------------------------------------------------------------
-                .ImportItem = Constant.Fixed.EImportItem.UserAuth
+                .ImportItem = Constant.Fixed.EImportItem.TRACK
 
                 With .TrackRequestItems
                     '----------------------------------------------------------------------------
@@ -252,7 +252,7 @@ Namespace GUI.Main.Controls
 
             Select Case objController.Result.Status
 
-                Case Constant.Fixed.EStatus.Successful
+                Case Constant.Fixed.EStatus.OK
                     '----------------------------------------------------------------------------
                     ' Track　が取り込んだ件数を設定
                     '----------------------------------------------------------------------------
@@ -277,9 +277,9 @@ Namespace GUI.Main.Controls
                         strResult = "Message_FailedDataLoad"
                     End If
 
-                Case Constant.Fixed.EStatus.Failed
+                Case Constant.Fixed.EStatus.NONE
                     strResult = "Message_FailedDataLoad"
-                Case Constant.Fixed.EStatus.Cancel
+                Case Constant.Fixed.EStatus.CANCEL
                     strResult = "Message_CancelDataLoad"
 
             End Select
@@ -315,7 +315,7 @@ Namespace GUI.Main.Controls
                 ' 取込制限
                 '----------------------------------------------------------------------------
                 With .ImportLimitSetting
-                    .Limit = Constant.Fixed.ELimit.Select
+                    .Limit = Constant.Fixed.ELimit.LIST_SELECT
 
                     ' 選択リスト
                     .ListStartRowCount = intListStartRowCount
@@ -325,7 +325,7 @@ Namespace GUI.Main.Controls
                 '----------------------------------------------------------------------------
                 ' 取込項目
                 '----------------------------------------------------------------------------
-                .ImportItem = Constant.Fixed.EImportItem.Abbr
+                .ImportItem = Constant.Fixed.EImportItem.ABBR
 
                 '----------------------------------------------------------------------------
                 ' 短縮(E-Mail/iFax),短縮(Fax),短縮(FTP),短縮(SMB)
@@ -361,17 +361,17 @@ Namespace GUI.Main.Controls
 
             Select Case objController.Result.Status
 
-                Case Constant.Fixed.EStatus.Successful
+                Case Constant.Fixed.EStatus.OK
 
                     '----------------------------------------------------------------------------
                     ' データ取り込み先を設定
                     '----------------------------------------------------------------------------
                     Select Case objController.Result.LimitListSelect
 
-                        Case Constant.Fixed.ELimitListSelect.Append
+                        Case Constant.Fixed.ELimitListSelect.START_ROW
                             intStartRow = 0
 
-                        Case Constant.Fixed.ELimitListSelect.Select
+                        Case Constant.Fixed.ELimitListSelect.SELECT_ROW
                             intStartRow = intSelectRow
 
                     End Select
@@ -392,9 +392,9 @@ Namespace GUI.Main.Controls
 
                     End If
 
-                Case Constant.Fixed.EStatus.Failed
+                Case Constant.Fixed.EStatus.NONE
                     strResult = "Message_FailedDataLoad"
-                Case Constant.Fixed.EStatus.Cancel
+                Case Constant.Fixed.EStatus.CANCEL
                     strResult = "Message_CancelDataLoad"
 
             End Select

@@ -238,12 +238,12 @@ Public Class MfpCounterInfo
                 FunctionName = ""
                 FunctionSubName = ""
                 If IsMonoMachine Then
-                    ' On mono devices, Total and TotalLarge use the shared total labels. All other
+                    ' On mono devices, the (black) total and large-size total use the shared total labels. All other
                     ' members use a key built from the enum member name, so renaming a member also
                     ' changes the resource key it needs.
-                    If t = DataObjectV71.Device.AdminInfo.Counter.CCopyCounterInfoList.ETotalCopyCounterType.Total OrElse _
-                        t = DataObjectV71.Device.AdminInfo.Counter.CCopyCounterInfoList.ETotalCopyCounterType.TotalLarge Then
-                        If t = DataObjectV71.Device.AdminInfo.Counter.CCopyCounterInfoList.ETotalCopyCounterType.Total Then
+                    If t = DataObjectV71.Device.AdminInfo.Counter.CCopyCounterInfoList.ETotalCopyCounterType.BwTotal OrElse _
+                        t = DataObjectV71.Device.AdminInfo.Counter.CCopyCounterInfoList.ETotalCopyCounterType.BwLarge Then
+                        If t = DataObjectV71.Device.AdminInfo.Counter.CCopyCounterInfoList.ETotalCopyCounterType.BwTotal Then
                             lsi.SubItems.Add(MfpLibrary.CResource.GetResource("Message_Counter_TotalCounter_Total", "", ""))
                         Else
                             lsi.SubItems.Add(MfpLibrary.CResource.GetResource("Message_Counter_TotalCounter_TotalLarge", "", ""))
@@ -273,9 +273,9 @@ Public Class MfpCounterInfo
                     FunctionName = ""
                     FunctionSubName = ""
                     If IsMonoMachine Then
-                        If t = DataObjectV71.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterType.Total OrElse _
-                            t = DataObjectV71.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterType.TotalLarge Then
-                            If t = DataObjectV71.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterType.Total Then
+                        If t = DataObjectV71.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterType.BwTotal OrElse _
+                            t = DataObjectV71.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterType.BwLarge Then
+                            If t = DataObjectV71.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterType.BwTotal Then
                                 lsi.SubItems.Add(MfpLibrary.CResource.GetResource("Message_Counter_TotalCounter_Total", "", ""))
                             Else
                                 lsi.SubItems.Add(MfpLibrary.CResource.GetResource("Message_Counter_TotalCounter_TotalLarge", "", ""))
@@ -300,9 +300,9 @@ Public Class MfpCounterInfo
                     FunctionName = ""
                     FunctionSubName = ""
                     If IsMonoMachine Then
-                        If t = DataObjectV71.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterTypeA4.Total OrElse _
-                            t = DataObjectV71.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterTypeA4.TotalLarge Then
-                            If t = DataObjectV71.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterTypeA4.Total Then
+                        If t = DataObjectV71.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterTypeA4.BwTotal OrElse _
+                            t = DataObjectV71.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterTypeA4.BwLarge Then
+                            If t = DataObjectV71.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterTypeA4.BwTotal Then
                                 lsi.SubItems.Add(MfpLibrary.CResource.GetResource("Message_Counter_TotalCounter_Total", "", ""))
                             Else
                                 lsi.SubItems.Add(MfpLibrary.CResource.GetResource("Message_Counter_TotalCounter_TotalLarge", "", ""))
@@ -329,9 +329,9 @@ Public Class MfpCounterInfo
                 FunctionName = ""
                 FunctionSubName = ""
                 If IsMonoMachine Then
-                    If t = DataObjectV71.Device.AdminInfo.Counter.CScanFaxCounterInfoList.ETotalScanFaxCounterType.Total OrElse _
-                        t = DataObjectV71.Device.AdminInfo.Counter.CScanFaxCounterInfoList.ETotalScanFaxCounterType.TotalLarge Then
-                        If t = DataObjectV71.Device.AdminInfo.Counter.CScanFaxCounterInfoList.ETotalScanFaxCounterType.Total Then
+                    If t = DataObjectV71.Device.AdminInfo.Counter.CScanFaxCounterInfoList.ETotalScanFaxCounterType.DocumentReadTotal OrElse _
+                        t = DataObjectV71.Device.AdminInfo.Counter.CScanFaxCounterInfoList.ETotalScanFaxCounterType.DocumentReadLarge Then
+                        If t = DataObjectV71.Device.AdminInfo.Counter.CScanFaxCounterInfoList.ETotalScanFaxCounterType.DocumentReadTotal Then
                             lsi.SubItems.Add(MfpLibrary.CResource.GetResource("Message_Counter_TotalCounter_Total", "", ""))
                         Else
                             lsi.SubItems.Add(MfpLibrary.CResource.GetResource("Message_Counter_TotalCounter_TotalLarge", "", ""))
@@ -358,18 +358,18 @@ Public Class MfpCounterInfo
         lsi = lstCounter.Items.Add(FunctionName)
         lsi.SubItems.Add(BlackFunctionName)
         lsi.SubItems.Add(TotalCounterPrintName)
-        lsi.SubItems.Add(BlackCounter.GetByType(DataObjectV71.Device.AdminInfo.Counter.CPaperSheetInfoList.EPaperSheetType.Total).ToString)
+        lsi.SubItems.Add(BlackCounter.GetByType(DataObjectV71.Device.AdminInfo.Counter.CPaperSheetInfoList.EPaperSheetType.PrintPageTotal).ToString)
         ' Colour total rows only for non-mono devices. They sit directly under the black total,
         ' before any per-size rows.
         If IsMonoMachine = False Then
             lsi = lstCounter.Items.Add("")
             lsi.SubItems.Add(FullColorFunctionName)
             lsi.SubItems.Add(TotalCounterPrintName)
-            lsi.SubItems.Add(FullColorCounter.GetByType(DataObjectV71.Device.AdminInfo.Counter.CPaperSheetInfoList.EPaperSheetType.Total).ToString)
+            lsi.SubItems.Add(FullColorCounter.GetByType(DataObjectV71.Device.AdminInfo.Counter.CPaperSheetInfoList.EPaperSheetType.PrintPageTotal).ToString)
             lsi = lstCounter.Items.Add("")
             lsi.SubItems.Add(DoubleColorFunctionName)
             lsi.SubItems.Add(TotalCounterPrintName)
-            lsi.SubItems.Add(DoubleColorCounter.GetByType(DataObjectV71.Device.AdminInfo.Counter.CPaperSheetInfoList.EPaperSheetType.Total).ToString)
+            lsi.SubItems.Add(DoubleColorCounter.GetByType(DataObjectV71.Device.AdminInfo.Counter.CPaperSheetInfoList.EPaperSheetType.PrintPageTotal).ToString)
         End If
 
         ' FunctionSubNamePaper labels only the first per-size row that is added. If no black row

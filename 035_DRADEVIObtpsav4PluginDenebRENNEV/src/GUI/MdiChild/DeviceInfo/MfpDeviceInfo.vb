@@ -67,27 +67,27 @@ Public Class MfpDeviceInfo
 
 
     ''' <summary>
-    ''' Returns an index into imgStatus, the state image list of lstDeviceStatus: 0 normal, warning
-    ''' or other; 1 disconnected; 2 paper or toner empty. Unlisted values fall to 0 and show the
-    ''' normal icon.
+    ''' Returns an index into imgStatus, the state image list of lstDeviceStatus: 0 ready, caution,
+    ''' attention or unknown; 1 not ready (disconnected); 2 paper or toner empty (Error1, Error2) or
+    ''' fatal. Unlisted values fall to 0 and show the normal icon.
     ''' </summary>
     Private Function getIconIndex(ByVal currentStatus As DataObjectV71.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus) As Integer
         Select Case currentStatus
-            Case DataObjectV71.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.ePrinterOthers
+            Case DataObjectV71.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Attention
                 Return 0
-            Case DataObjectV71.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.ePrinterNormal
+            Case DataObjectV71.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Ready
                 Return 0
-            Case DataObjectV71.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.ePrinterNormalPaperEmpty
+            Case DataObjectV71.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Error1
                 Return 2
-            Case DataObjectV71.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.ePrinterNormalTonerEmpty
+            Case DataObjectV71.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Error2
                 Return 2
-            Case DataObjectV71.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.ePrinterErrorEmpty
+            Case DataObjectV71.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Fatal
                 Return 2
-            Case DataObjectV71.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.ePrinterWarning
+            Case DataObjectV71.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Caution
                 Return 0
-            Case DataObjectV71.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.ePrinterDisconnect
+            Case DataObjectV71.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.NotReady
                 Return 1
-            Case DataObjectV71.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.ePrinterOther
+            Case DataObjectV71.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Unknown
                 Return 0
             Case Else
                 Return 0
@@ -99,21 +99,21 @@ Public Class MfpDeviceInfo
     ''' </summary>
     Private Function getIconIndex(ByVal currentStatus As DataObjectV71.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus) As Integer
         Select Case currentStatus
-            Case DataObjectV71.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.eScannerOthers
+            Case DataObjectV71.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Attention
                 Return 0
-            Case DataObjectV71.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.eScannerNormal
+            Case DataObjectV71.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Ready
                 Return 0
-            Case DataObjectV71.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.eScannerNormalPaperEmpty
+            Case DataObjectV71.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Error1
                 Return 2
-            Case DataObjectV71.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.eScannerNormalTonerEmpty
+            Case DataObjectV71.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Error2
                 Return 2
-            Case DataObjectV71.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.eScannerErrorEmpty
+            Case DataObjectV71.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Fatal
                 Return 2
-            Case DataObjectV71.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.eScannerWarning
+            Case DataObjectV71.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Caution
                 Return 0
-            Case DataObjectV71.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.eScannerDisconnect
+            Case DataObjectV71.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.NotReady
                 Return 1
-            Case DataObjectV71.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.eScannerOther
+            Case DataObjectV71.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Unknown
                 Return 0
             Case Else
                 Return 0
