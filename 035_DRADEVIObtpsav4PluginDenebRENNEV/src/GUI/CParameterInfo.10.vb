@@ -219,8 +219,8 @@ Namespace GUI
         ''' <remarks></remarks>
         Public Function IsTrackTypePassword(ByVal objDeviceInfo As DataObjectV71.CDevice) As Boolean
             ' There is no Try here, unlike the support checks, so a Nothing device or missing
-            ' authentication data throws to the caller. Only MatchPasswordOnly returns True.
-            If objDeviceInfo.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.MatchPasswordOnly Then
+            ' authentication data throws to the caller. Only TrackPasswordOnly returns True.
+            If objDeviceInfo.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
                 Return True
             Else
                 Return False
@@ -401,22 +401,21 @@ Namespace GUI
             '# 該当コード：CaptureLibrary.CAuthSetting.GetDeviceAuthModeDisplayExpression
             '# 現在の処理（５.５までの機種）に則り変更する。
             Select Case objAuthSetting.SimpleAuthenticateMode
-                ' MatchPasswordOnly uses the TrackPasswordOnly key, and TrackAccountOnly uses the
-                ' TrackAccount key.
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.None_
+                ' Each mode uses the resource key of its own name.
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                     strAuthMode = CResource.GetResource("AuthModeSimple_None", "", "")
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.MatchPasswordOnly
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     strAuthMode = CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccountOnly
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                     strAuthMode = CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthenticateOnly
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     strAuthMode = CResource.GetResource("AuthModeSimple_UserAuth", "", "")
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthenticateAndTrackAccountOnly
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     strAuthMode = CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
 
-                ' Card and any unlisted mode give an empty string, so no mode text is shown for
+                ' MiddleServer and any unlisted mode give an empty string, so no mode text is shown for
                 ' them.
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.Card
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
                     strAuthMode = ""
                 Case Else
                     strAuthMode = ""
@@ -443,27 +442,27 @@ Namespace GUI
             '# 該当コード：CaptureLibrary.CAuthSetting.GetDeviceAuthModeDisplayExpression
             '# 現在の処理（５.５までの機種）に則り変更する。
             Select Case objAuthSetting.SimpleAuthenticateMode_MideVan
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None_
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None
                     strAuthMode = CResource.GetResource("AuthModeSimple_None", "", "")
                 ' The case order differs from GetAuthModeDisplayExpression, but each mode maps to
-                ' the same resource key there. For example, MatchPasswordOnly maps to
+                ' the same resource key there. For example, TrackPasswordOnly maps to
                 ' AuthModeSimple_TrackPasswordOnly.
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccountOnly
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
                     strAuthMode = CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MatchPasswordOnly
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                     strAuthMode = CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
 
-                ' Plain user authentication, ID and password, card and biometrics all share the
-                ' single user-authentication text.
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthenticateOnly, DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.IDAndPasswordOnly, DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Card, DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Biometrics
+                ' Plain user authentication and user authentication with a server (Server, UserAuthAndServer,
+                ' UserAuthAndExtServer) all share the single user-authentication text.
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth, DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer, DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer, DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server
                     strAuthMode = CResource.GetResource("AuthModeSimple_UserAuth", "", "")
 
                 ' Every with-track-account variant shares the user-authentication-and-track text.
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthenticateAndTrackAccountOnly, DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.IDAndPasswordAndTrackAccountOnly, DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CardAndTrackAccountOnly, DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.BiometricsAndTrackAccountOnly
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer, DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer, DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                     strAuthMode = CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
 
 
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Card
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                     strAuthMode = ""
                 Case Else
                     strAuthMode = ""
@@ -514,22 +513,22 @@ Namespace GUI
             Select Case objAuthSetting.SimpleAuthenticateMode
                 ' None and the two track-only modes have no user accounts to edit, so the user
                 ' screen is withheld.
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.None_, _
-                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.MatchPasswordOnly, _
-                     DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccountOnly
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.None, _
+                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly, _
+                     DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
 
                     'トラック認証の場合，選択できない
                     Return False
 
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthenticateOnly, _
-                     DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthenticateAndTrackAccountOnly
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth, _
+                     DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
 
                     'ユーザー、パスワード、JEITAトラック使用するのでユーザーフォームは表示する
                     Return True
 
-                ' Card disables user settings here, whereas DoUserSetting_MideVan enables them for
-                ' Card.
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.Card
+                ' MiddleServer disables user settings here, whereas DoUserSetting_MideVan enables them for
+                ' the user-authentication-with-server modes.
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
                     Return False
 
                 Case Else
@@ -547,24 +546,24 @@ Namespace GUI
         ''' <remarks></remarks>
         Public Function DoUserSetting_MideVan(ByVal objAuthSetting As DataObjectV71.Device.UserAuth.CAuthSetting) As Boolean
             Select Case objAuthSetting.SimpleAuthenticateMode_MideVan
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None_, _
-                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccountOnly, _
-                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MatchPasswordOnly
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None, _
+                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount, _
+                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
 
                     'トラック認証の場合，選択できない
                     Return False
 
-                ' Every user-authentication variant, including card and biometrics with or without
+                ' Every user-authentication variant, with or without a server and with or without
                 ' track account, enables the user settings screen. Only None, the track-only modes
                 ' and unlisted values disable it.
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthenticateOnly, _
-                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthenticateAndTrackAccountOnly, _
-                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Card, _
-                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.IDAndPasswordOnly, _
-                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.IDAndPasswordAndTrackAccountOnly, _
-                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CardAndTrackAccountOnly, _
-                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Biometrics, _
-                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.BiometricsAndTrackAccountOnly
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth, _
+                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, _
+                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer, _
+                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer, _
+                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer, _
+                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer, _
+                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server, _
+                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
 
                     'ユーザー、パスワード、JEITAカード、生体且つJEITAトラック使用するのでユーザーフォームは表示する
 
@@ -661,24 +660,24 @@ Namespace GUI
         ''' <remarks></remarks>
         Public Function DoTrackSetting(ByVal objAuthSetting As DataObjectV71.Device.UserAuth.CAuthSetting) As Boolean
             ' Track settings apply to password-only, track-account and user-plus-track modes.
-            ' None, user-only, Card and unlisted modes return False.
+            ' None, user-only, MiddleServer and unlisted modes return False.
             Select Case objAuthSetting.SimpleAuthenticateMode
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.None_, _
-                   DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthenticateOnly
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.None, _
+                   DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     'ユーザー認証の場合、パスワードは必須項目なので設定不要
                     'ユーザーパスワードＪＩＴＥＡ１０分前
                     '認証デバイス書込み時使用しないトラックＩＤが選択されている
                     Return False
 
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.MatchPasswordOnly, _
-                         DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccountOnly
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly, _
+                         DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                     'トラックＩＤの場合，トラック認証であることを明示するため必ず表示
                     Return True
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthenticateAndTrackAccountOnly
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     '全文字の場合、アカウント・パスワードは入力項目
                     Return True
 
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.Card
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
                     Return False
 
                 Case Else
@@ -696,9 +695,9 @@ Namespace GUI
             Select Case objAuthSetting.SimpleAuthenticateMode_MideVan
                 ' ID and password without track account is treated like user-only authentication,
                 ' so no track setting is offered.
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None_, _
-                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthenticateOnly, _
-                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.IDAndPasswordOnly
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None, _
+                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth, _
+                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer
 
                     'ユーザー認証の場合、パスワードは必須項目なので設定不要
                     'ユーザーパスワードＪＩＴＥＡ１０分前
@@ -706,21 +705,21 @@ Namespace GUI
 
                     Return False
 
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MatchPasswordOnly, _
-                        DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccountOnly
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly, _
+                        DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
                     'トラックＩＤの場合，トラック認証であることを明示するため必ず表示
                     Return True
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthenticateAndTrackAccountOnly, _
-                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.BiometricsAndTrackAccountOnly, _
-                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CardAndTrackAccountOnly, _
-                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.IDAndPasswordAndTrackAccountOnly
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, _
+                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer, _
+                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer, _
+                    DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
 
                     '全文字の場合、アカウント・パスワードは入力項目
                     Return True
 
 
-                ' Card and Biometrics without track account fall here and return False, while
-                ' their track-account variants above return True.
+                ' The user-authentication-with-server modes without track account fall here and return
+                ' False, while their track-account variants above return True.
                 Case Else
                     Return False
             End Select

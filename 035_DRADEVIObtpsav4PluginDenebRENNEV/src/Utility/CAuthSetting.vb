@@ -61,10 +61,10 @@ Public Class CAuthSetting
 #Region " NoYellowOutput "
     Public Shared Function IsUserAuthAndTrack(ByVal objAuthSetting As UserAuth.CAuthSetting) As Boolean
 
-        ' Only UserAndTrack returns True. Every other mode, including ones added later, returns
+        ' Only UserAuthAndTrack returns True. Every other mode, including ones added later, returns
         ' False.
         Select Case objAuthSetting.SimpleAuthenticateMode
-            Case UserAuth.CAuthSetting.EAuthModeSimple.UserAndTrack
+            Case UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True
             Case Else
                 Return False
@@ -336,7 +336,7 @@ Public Class CAuthSetting
         Dim targetNo As Integer
         Dim maxValue As Integer
         Dim tmpValue As Integer
-        If targetauthsettingdata.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.UserAndTrack Then
+        If targetauthsettingdata.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
 
             'AssignedAuthUser値を1/10の整数に変換
             targetNo = Convert.ToInt32((Integer.Parse(targetauthsettingdata.AuthMode.AssignedAuthUser) / 10) + 0.05)
