@@ -188,15 +188,15 @@ Partial Public Class CParameterInfo
 
         Select Case (intFunctionItem)
             Case 6
-                CType(myAbstractMfpView(intFunctionItem), MdiChild.AuthSetting.MfpUserSetting).DispListView()
+                CObj(myAbstractMfpView(intFunctionItem)).DispListView()
             Case 9
-                Dim objMfpGroupSetting As GUI.MdiChild.AddressSetting.MfpGroupSetting = CType(myAbstractMfpView(intFunctionItem), GUI.MdiChild.AddressSetting.MfpGroupSetting)
+                Dim objMfpGroupSetting As Object = myAbstractMfpView(intFunctionItem)
                 ' The group and program-key views are redrawn first and then recount, so the count
                 ' reflects the list that was just redisplayed.
                 objMfpGroupSetting.ReDispListView()
                 objMfpGroupSetting.GetDataCount()
             Case TreeItem_ProgramKeySetting
-                Dim objMfpProgramKeySetting As GUI.MdiChild.AddressSetting.MfpProgramKeySetting = CType(myAbstractMfpView(intFunctionItem), GUI.MdiChild.AddressSetting.MfpProgramKeySetting)
+                Dim objMfpProgramKeySetting As Object = myAbstractMfpView(intFunctionItem)
                 objMfpProgramKeySetting.ReDispListView()
                 objMfpProgramKeySetting.GetDataCount()
         End Select
@@ -277,12 +277,12 @@ Partial Public Class CParameterInfo
     Public Sub UpDateIpfilteringTree(ByVal objDeviceAdminSetting As Device.CDeviceAdminSetting)
         ' There is no Nothing check here. Both admission and rejection views must already exist,
         ' or the call throws NullReferenceException.
-        Dim objMfpAdmissionSetting As GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpAdmissionSetting = CType(myAbstractMfpView(TreeItem_IpFilterAdmission), GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpAdmissionSetting)
+        Dim objMfpAdmissionSetting As Object = myAbstractMfpView(TreeItem_IpFilterAdmission)
         ' Each view is reloaded from objDeviceAdminSetting before ReviewSubItem runs.
         objMfpAdmissionSetting.ResetObjectToGUI(objDeviceAdminSetting)
         objMfpAdmissionSetting.ReviewSubItem()
 
-        Dim objMfpRejectionSetting As GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpRejectionSetting = CType(myAbstractMfpView(TreeItem_IpFilterRejection), GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpRejectionSetting)
+        Dim objMfpRejectionSetting As Object = myAbstractMfpView(TreeItem_IpFilterRejection)
         objMfpRejectionSetting.ResetObjectToGUI(objDeviceAdminSetting)
         objMfpRejectionSetting.ReviewSubItem()
 
@@ -291,11 +291,11 @@ Partial Public Class CParameterInfo
     Public Sub UpDateIpv6filteringTree(ByVal objDeviceAdminSetting As Device.CDeviceAdminSetting)
         ' The IPv6 views follow the same rule: both must already exist, and each is reloaded
         ' before ReviewSubItem.
-        Dim objMfpAdmissionSetting As GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpIPv6AdmissionSetting = CType(myAbstractMfpView(TreeItem_Ipv6FilterAdmission), GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpIPv6AdmissionSetting)
+        Dim objMfpAdmissionSetting As Object = myAbstractMfpView(TreeItem_Ipv6FilterAdmission)
         objMfpAdmissionSetting.ResetObjectToGUI(objDeviceAdminSetting)
         objMfpAdmissionSetting.ReviewSubItem()
 
-        Dim objMfpRejectionSetting As GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpIPv6RejectionSetting = CType(myAbstractMfpView(TreeItem_Ipv6FilterRejection), GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpIPv6RejectionSetting)
+        Dim objMfpRejectionSetting As Object = myAbstractMfpView(TreeItem_Ipv6FilterRejection)
         objMfpRejectionSetting.ResetObjectToGUI(objDeviceAdminSetting)
         objMfpRejectionSetting.ReviewSubItem()
     End Sub
@@ -308,13 +308,13 @@ Partial Public Class CParameterInfo
         ' Refreshes only a view that has been created, so calling this before the screen is opened
         ' is harmless.
         If (Not myAbstractMfpView(TreeItem_DistributedScan) Is Nothing) Then
-            CType(myAbstractMfpView(TreeItem_DistributedScan), GUI.MdiChild.AdminSetting.Network.MfpDistributedScanSetting).SetControlEnable()
+            CObj(myAbstractMfpView(TreeItem_DistributedScan)).SetControlEnable()
         End If
     End Sub
 
     Public Sub UpDateDpwsExtensionSettingTree(ByVal objDeviceAdminSetting As Device.CDeviceAdminSetting)
         If (Not myAbstractMfpView(TreeItem_DpwsExtension) Is Nothing) Then
-            CType(myAbstractMfpView(TreeItem_DpwsExtension), GUI.MdiChild.AdminSetting.Network.MfpDpwsExtensionSetting).SetControlEnable()
+            CObj(myAbstractMfpView(TreeItem_DpwsExtension)).SetControlEnable()
         End If
     End Sub
 
@@ -326,13 +326,13 @@ Partial Public Class CParameterInfo
     ''' </summary>
     Public Sub UpDateAuthLdapServerSettingTree()
         If (Not myAbstractMfpView(TreeItem_AuthLdapServerSetting) Is Nothing) Then
-            CType(myAbstractMfpView(TreeItem_AuthLdapServerSetting), GUI.MdiChild.AuthSetting.MfpAuthLdapServerSetting).Refresh2Temp()
+            CObj(myAbstractMfpView(TreeItem_AuthLdapServerSetting)).Refresh2Temp()
         End If
     End Sub
 
     Public Sub SetEnabledAuthLdapServerSettingTree()
         If (Not myAbstractMfpView(TreeItem_AuthLdapServerSetting) Is Nothing) Then
-            CType(myAbstractMfpView(TreeItem_AuthLdapServerSetting), GUI.MdiChild.AuthSetting.MfpAuthLdapServerSetting).SetEnabled()
+            CObj(myAbstractMfpView(TreeItem_AuthLdapServerSetting)).SetEnabled()
         End If
     End Sub
 
@@ -342,13 +342,13 @@ Partial Public Class CParameterInfo
     Public Sub UpDatePrintEasyAuthentication()
         ' Skipped when the view has not been created yet.
         If (Not myAbstractMfpView(TreeItem_PrintEasyAuthentication) Is Nothing) Then
-            CType(myAbstractMfpView(TreeItem_PrintEasyAuthentication), GUI.MdiChild.AuthSetting.MfpPrintEasyAuthentication).Refresh2Temp()
+            CObj(myAbstractMfpView(TreeItem_PrintEasyAuthentication)).Refresh2Temp()
         End If
     End Sub
 
     Public Sub SetEnabledPrintEasyAuthentication()
         If (Not myAbstractMfpView(TreeItem_PrintEasyAuthentication) Is Nothing) Then
-            CType(myAbstractMfpView(TreeItem_PrintEasyAuthentication), GUI.MdiChild.AuthSetting.MfpPrintEasyAuthentication).SetEnabled()
+            CObj(myAbstractMfpView(TreeItem_PrintEasyAuthentication)).SetEnabled()
         End If
     End Sub
 

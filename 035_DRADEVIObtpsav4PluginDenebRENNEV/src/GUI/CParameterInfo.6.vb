@@ -676,7 +676,7 @@ Namespace GUI
             ' Refresh only if that child view is open. The index is TreeItem_AuthLdapServerSetting
             ' + 32 = 102.
             If myAbstractMfpView(CParameterInfo.TreeItem_AuthLdapCardInformationWriteSetting) Is Nothing = False Then
-                CType(myAbstractMfpView(CParameterInfo.TreeItem_AuthLdapCardInformationWriteSetting), MdiChild.AuthSetting.MfpAuthLdapCardInformationWriteSetting).Refrash()
+                CObj(myAbstractMfpView(CParameterInfo.TreeItem_AuthLdapCardInformationWriteSetting)).Refrash()
             End If
         End Sub
 
@@ -699,30 +699,30 @@ Namespace GUI
 
             'アドレス情報
             If myAbstractMfpView(7) Is Nothing = False Then
-                CType(myAbstractMfpView(7), MdiChild.AddressSetting.MfpAddressInfo).DispData()
+                CObj(myAbstractMfpView(7)).DispData()
             End If
 
             If blnUpdateTrackList = True Then
                 'トラック設定
                 If myAbstractMfpView(5) Is Nothing = False Then
-                    CType(myAbstractMfpView(5), MdiChild.AuthSetting.MfpTrackSetting).DispListView()
+                    CObj(myAbstractMfpView(5)).DispListView()
                 End If
             End If
             If blnUpdateUserList = True Then
                 'ユーザー設定
                 If myAbstractMfpView(6) Is Nothing = False Then
-                    CType(myAbstractMfpView(6), MdiChild.AuthSetting.MfpUserSetting).DispListView()
+                    CObj(myAbstractMfpView(6)).DispListView()
                 End If
             End If
 
             ' The VLAN address view is refreshed whenever it is open. The VLAN user list is
             ' refreshed only when blnUpdateUserList is set.
             If myAbstractMfpView(CParameterInfo.TreeItem_AddressInfoVLAN) Is Nothing = False Then
-                CType(myAbstractMfpView(CParameterInfo.TreeItem_AddressInfoVLAN), MdiChild.AddressSettingVLAN.MfpAddressInfoVLAN).DispData()
+                CObj(myAbstractMfpView(CParameterInfo.TreeItem_AddressInfoVLAN)).DispData()
             End If
             If blnUpdateUserList = True Then
                 If myAbstractMfpView(CParameterInfo.TreeItem_UserSettingVLAN) Is Nothing = False Then
-                    CType(myAbstractMfpView(CParameterInfo.TreeItem_UserSettingVLAN), MdiChild.AuthSettingVLAN.MfpUserSettingVLAN).DispListView()
+                    CObj(myAbstractMfpView(CParameterInfo.TreeItem_UserSettingVLAN)).DispListView()
                 End If
             End If
 
@@ -887,13 +887,13 @@ Namespace GUI
 
             '管理者設定モジュールの階層更新
             If myAbstractMfpView(CParameterInfo.TreeItem_PowerManageRoot) Is Nothing = False Then
-                CType(myAbstractMfpView(CParameterInfo.TreeItem_PowerManageRoot), MdiChild.AdminSetting.MfpPawerManageInfo).ReviewSubItem()
+                CObj(myAbstractMfpView(CParameterInfo.TreeItem_PowerManageRoot)).ReviewSubItem()
             End If
             If myAbstractMfpView(CParameterInfo.TreeItem_IpFilterRoot) IsNot Nothing Then
-                CType(myAbstractMfpView(CParameterInfo.TreeItem_IpFilterRoot), MdiChild.AdminSetting.Network.MfpIPFilteringInfo).ReviewSubItem()
+                CObj(myAbstractMfpView(CParameterInfo.TreeItem_IpFilterRoot)).ReviewSubItem()
             End If
             If myAbstractMfpView(CParameterInfo.TreeItem_Ipv6FilterRoot) IsNot Nothing Then
-                CType(myAbstractMfpView(CParameterInfo.TreeItem_Ipv6FilterRoot), MdiChild.AdminSetting.Network.MfpIPv6FilteringInfo).ReviewSubItem()
+                CObj(myAbstractMfpView(CParameterInfo.TreeItem_Ipv6FilterRoot)).ReviewSubItem()
             End If
         End Sub
 
