@@ -1281,27 +1281,27 @@ Namespace Utility
                 .Add(New CComboBoxListItem("8K_3", Library.CResource.GetResource("SizeCode_8K_3", "", "")))
                 .Add(New CComboBoxListItem("16K_3", Library.CResource.GetResource("SizeCode_16K_3", "", "")))
 
-                ' At most one Fls size is added, chosen by the device. Unknown adds none.
+                ' At most one Fls size is added, chosen by the device. None adds none.
                 Select Case objDeviceInfo.WhatIsMyFoolsCap
-                    Case FoolsCapType.Fools1
+                    Case FoolsCapType.Fls1
                         .Add(New CComboBoxListItem("Fls1", Library.CResource.GetResource("SizeCode_Fls1", "", "")))
 
-                    Case FoolsCapType.Fools2
+                    Case FoolsCapType.Fls2
                         .Add(New CComboBoxListItem("Fls2", Library.CResource.GetResource("SizeCode_Fls2", "", "")))
 
-                    Case FoolsCapType.Fools3
+                    Case FoolsCapType.Fls3
                         .Add(New CComboBoxListItem("Fls3", Library.CResource.GetResource("SizeCode_Fls3", "", "")))
 
-                    Case FoolsCapType.Fools4
+                    Case FoolsCapType.Fls4
                         .Add(New CComboBoxListItem("Fls4", Library.CResource.GetResource("SizeCode_Fls4", "", "")))
 
-                    Case FoolsCapType.Fools5
+                    Case FoolsCapType.Fls5
                         .Add(New CComboBoxListItem("Fls5", Library.CResource.GetResource("SizeCode_Fls5", "", "")))
 
-                    Case FoolsCapType.Fools6
+                    Case FoolsCapType.Fls6
                         .Add(New CComboBoxListItem("Fls6", Library.CResource.GetResource("SizeCode_Fls6", "", "")))
 
-                    Case FoolsCapType.Unknown
+                    Case FoolsCapType.None
                 End Select
 
                 ' Region-specific sizes are added after the common ones. A market area outside
@@ -1350,22 +1350,22 @@ Namespace Utility
                 .Add(New CComboBoxListItem("16K_3", Library.CResource.GetResource("SizeCode_16K_3", "", "")))
 
                 Select Case objDeviceInfo.WhatIsMyFoolsCap
-                    Case FoolsCapType.Fools1
+                    Case FoolsCapType.Fls1
                         .Add(New CComboBoxListItem("Fls1", Library.CResource.GetResource("SizeCode_Fls1", "", "")))
 
-                    Case FoolsCapType.Fools2
+                    Case FoolsCapType.Fls2
                         .Add(New CComboBoxListItem("Fls2", Library.CResource.GetResource("SizeCode_Fls2", "", "")))
 
-                    Case FoolsCapType.Fools3
+                    Case FoolsCapType.Fls3
                         .Add(New CComboBoxListItem("Fls3", Library.CResource.GetResource("SizeCode_Fls3", "", "")))
 
-                    Case FoolsCapType.Fools5
+                    Case FoolsCapType.Fls5
                         .Add(New CComboBoxListItem("Fls5", Library.CResource.GetResource("SizeCode_Fls5", "", "")))
 
-                    Case FoolsCapType.Fools6
+                    Case FoolsCapType.Fls6
                         .Add(New CComboBoxListItem("Fls6", Library.CResource.GetResource("SizeCode_Fls6", "", "")))
 
-                    Case FoolsCapType.Unknown
+                    Case FoolsCapType.None
                 End Select
 
                 Select Case objDeviceInfo.WhatIsMyMarketArea

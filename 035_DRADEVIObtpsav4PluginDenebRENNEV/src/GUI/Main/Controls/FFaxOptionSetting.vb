@@ -24,7 +24,7 @@ Namespace GUI.Main.Controls
 #End Region
         Private myParameterInfo As CParameterInfo
         Private mySendMode As SendModeType = SendModeType.Fax
-        Private myDeviceType As TargetModelType = TargetModelType.Mono
+        Private myDeviceType As TargetModelType = TargetModelType.Monochrome
 
 
         ''' <summary>
@@ -73,7 +73,7 @@ Namespace GUI.Main.Controls
             Else
                 rdoSipFax_Acs.Checked = True
             End If
-            If myDeviceType = TargetModelType.PsWindows Then
+            If myDeviceType = TargetModelType.Color Then
                 rdoDeviceTypeColor_Acs.Checked = True
             Else
                 rdoDeviceTypeMono_Acs.Checked = True
@@ -117,12 +117,12 @@ Namespace GUI.Main.Controls
             Else
                 mySendMode = SendModeType.SipFax
             End If
-            ' Colour is stored as PsWindows; any other state, including neither radio checked,
-            ' gives Mono.
+            ' Colour is stored as Color; any other state, including neither radio checked,
+            ' gives Monochrome.
             If rdoDeviceTypeColor_Acs.Checked Then
-                myDeviceType = TargetModelType.PsWindows
+                myDeviceType = TargetModelType.Color
             Else
-                myDeviceType = TargetModelType.Mono
+                myDeviceType = TargetModelType.Monochrome
             End If
         End Sub
 

@@ -95,13 +95,13 @@ Public Class UCtlIconListAuth
                     Select Case .WhatIsMyServerType
                         Case Device.Common.CEnumDefine.AuthServerType.ActiveDirectory
                             rtn = IMAGE_INDEX_ActiveDirectory
-                        Case Device.Common.CEnumDefine.AuthServerType.NTLMv1
+                        Case Device.Common.CEnumDefine.AuthServerType.Ntlm
                             rtn = IMAGE_INDEX_NTLMv1
                         Case Device.Common.CEnumDefine.AuthServerType.NTLMv2
                             rtn = IMAGE_INDEX_NTLMv2
-                        ' Only LDAPauthSimple maps to the LDAP icon; any other LDAP variant takes
+                        ' Only Ldap maps to the LDAP icon; any other LDAP variant takes
                         ' the Case Else branch.
-                        Case Device.Common.CEnumDefine.AuthServerType.LDAPauthSimple
+                        Case Device.Common.CEnumDefine.AuthServerType.Ldap
                             rtn = IMAGE_INDEX_LDAP
                         Case Else
                             rtn = IMAGE_INDEX_NO_ENTRY
