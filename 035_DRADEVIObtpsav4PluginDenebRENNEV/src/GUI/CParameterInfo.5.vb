@@ -19,24 +19,24 @@ Namespace GUI
             Dim strMessage As String
 
             ' Each edit flag maps to a fixed slot in myEditModeString, so the array order must
-            ' match. Deleted gives an empty label and slot 3 is never read. The array needs at
-            ' least 8 entries.
+            ' match. NotRegistered (an empty entry) gives an empty label and slot 3 is never read.
+            ' The array needs at least 8 entries.
             Select Case objEditFlag
-                Case EEditFlag.copied
+                Case EEditFlag.Appended
                     strMessage = myEditModeString(0)
-                Case EEditFlag.modified
+                Case EEditFlag.Modified
                     strMessage = myEditModeString(1)
-                Case EEditFlag.[nothing]
+                Case EEditFlag.Deleted
                     strMessage = myEditModeString(2)
-                Case EEditFlag.deleted
+                Case EEditFlag.NotRegistered
                     strMessage = ""
-                Case EEditFlag.deletedAdd
+                Case EEditFlag.Registered
                     strMessage = myEditModeString(4)
-                Case EEditFlag.added
+                Case EEditFlag.OnError
                     strMessage = myEditModeString(5)
-                Case EEditFlag.modifiedAdd
+                Case EEditFlag.OnErrorDuplicate
                     strMessage = myEditModeString(6)
-                Case EEditFlag.movedAdd
+                Case EEditFlag.EmptyPacketFilterData
                     strMessage = myEditModeString(7)
                 Case Else
                     strMessage = ""

@@ -94,12 +94,12 @@ Namespace GUI.MdiChild.BoxInfo
                         ' Item number 0 matches no case in GetItemData and yields an empty string.
                         ' The status text below then replaces it.
                         Dim myItem As ListViewItem = .Items.Add(Me.GetItemData(UserBoxObject(intBox), 0))
-                        If Me.UserBoxObject(intBox).EditFlag = CEnumDefine.EEditFlag.Changed Then
-                            myItem.Text = m_ParameterInfo.GetStatusMessage(CEnumDefine.EEditFlag.Changed)
-                        ElseIf Me.UserBoxObject(intBox).EditFlag = CEnumDefine.EEditFlag.[New] Then
-                            myItem.Text = m_ParameterInfo.GetStatusMessage(CEnumDefine.EEditFlag.[New])
+                        If Me.UserBoxObject(intBox).EditFlag = CEnumDefine.EEditFlag.Modified Then
+                            myItem.Text = m_ParameterInfo.GetStatusMessage(CEnumDefine.EEditFlag.Modified)
+                        ElseIf Me.UserBoxObject(intBox).EditFlag = CEnumDefine.EEditFlag.Appended Then
+                            myItem.Text = m_ParameterInfo.GetStatusMessage(CEnumDefine.EEditFlag.Appended)
                         Else
-                            myItem.Text = m_ParameterInfo.GetStatusMessage(CEnumDefine.EEditFlag.Imported)
+                            myItem.Text = m_ParameterInfo.GetStatusMessage(CEnumDefine.EEditFlag.Registered)
                         End If
                         With myItem
                             ' Starts at 1 because column 0 holds the edit status. Only visible
