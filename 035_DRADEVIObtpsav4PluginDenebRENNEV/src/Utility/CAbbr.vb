@@ -542,8 +542,8 @@ Namespace Utility
             Next
 
             '地方仕様対応
-            If objMyDeviceInfo.WhatIsMyMarketArea <> CEnumDefine.MarketAreaType.Global Then
-                ' Outside the Global market, the listed search keys of the pasted result are
+            If objMyDeviceInfo.WhatIsMyMarketArea <> CEnumDefine.MarketAreaType.Japan Then
+                ' Outside the Japanese market, the listed search keys of the pasted result are
                 ' mapped to "Other".
                 CAbbr.ConvertItemData(objTmpAbbrCollection)
             End If
@@ -592,7 +592,7 @@ Namespace Utility
             For Each objGroupAbbr As DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.CGroupAbbr In objGroupAbbrCollection
                 With objGroupAbbr
                     If .IsEntry Or .IsError Then
-                        If Not editSendGroupType = CEnumDefine.SendGroupType.GroupOrProgram Then 'Program Key,UniversalSendの場合は、セットしても２ndに反映しないため
+                        If Not editSendGroupType = CEnumDefine.SendGroupType.DoNotCare Then 'Program Key,UniversalSendの場合は、セットしても２ndに反映しないため
 
                             If Not .WhatIsMySendGroup = editSendGroupType Then '送信方法によるグループが一致している場合はにこの処理はしない。
                                 Dim idx As Integer = -1
@@ -633,7 +633,7 @@ Namespace Utility
                 objTmpProgramKey = objProgramKey
                 With objTmpProgramKey
                     If .IsEntry Or .IsError Then
-                        If Not editSendGroupType = CEnumDefine.SendGroupType.GroupOrProgram Then 'Program Key,UniversalSendの場合は、セットしても２ndに反映しないため
+                        If Not editSendGroupType = CEnumDefine.SendGroupType.DoNotCare Then 'Program Key,UniversalSendの場合は、セットしても２ndに反映しないため
 
                             If Not .WhatIsMySendGroup = editSendGroupType Then '送信方法によるグループが一致している場合はにこの処理はしない。
                                 ' Only program keys that send to a speed-dial number can refer to
@@ -668,37 +668,37 @@ Namespace Utility
 
             Select Case strSendMode
                 Case "Email"
-                    Return CEnumDefine.SendGroupType.GroupOrProgram
+                    Return CEnumDefine.SendGroupType.DoNotCare
 
                 Case "Ftp"
-                    Return CEnumDefine.SendGroupType.File
+                    Return CEnumDefine.SendGroupType.Scan
 
                 Case "Smb"
-                    Return CEnumDefine.SendGroupType.File
+                    Return CEnumDefine.SendGroupType.Scan
 
                 Case "Fax"
                     Return CEnumDefine.SendGroupType.Fax
 
                 Case "Box"
-                    Return CEnumDefine.SendGroupType.GroupOrProgram
+                    Return CEnumDefine.SendGroupType.DoNotCare
 
                 Case "Ifax"
-                    Return CEnumDefine.SendGroupType.GroupOrProgram
+                    Return CEnumDefine.SendGroupType.DoNotCare
 
                 Case "Abbr"
-                    Return CEnumDefine.SendGroupType.GroupOrProgram
+                    Return CEnumDefine.SendGroupType.DoNotCare
 
                 Case "GroupAbbr"
-                    Return CEnumDefine.SendGroupType.GroupOrProgram
+                    Return CEnumDefine.SendGroupType.DoNotCare
 
                 Case "UniversalSend"
-                    Return CEnumDefine.SendGroupType.GroupOrProgram
+                    Return CEnumDefine.SendGroupType.DoNotCare
 
                 Case "None"
-                    Return CEnumDefine.SendGroupType.GroupOrProgram
+                    Return CEnumDefine.SendGroupType.DoNotCare
 
                 Case ""
-                    Return CEnumDefine.SendGroupType.GroupOrProgram
+                    Return CEnumDefine.SendGroupType.DoNotCare
 
                 ' SipFax, IPAddressFax and any mode not listed fall through to the end of the
                 ' function and return the zero value of SendGroupType.

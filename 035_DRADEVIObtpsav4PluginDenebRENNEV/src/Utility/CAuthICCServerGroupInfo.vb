@@ -120,9 +120,9 @@ Namespace Utility
 			For Each objIccServerInfo As DataObjectV71.Device.UserAuth.Parameter.CIccServerGroupServerInfo In objDevice.DeviceDataB02.Authentication.AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList
 				'編集状態判定
 				Select Case (objIccServerInfo.EditFlag)
-					' Only servers whose edit flag is Clear, 1 or 3 become candidates. Any other
+					' Only servers whose edit flag is Modified, 1 (Appended) or 3 (Registered) become candidates. Any other
 					' flag keeps the server out of both selection lists.
-					Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Clear, _
+					Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, _
 						 CType(1, DataObjectV71.Device.Common.CEnumDefine.EEditFlag), _
 						 CType(3, DataObjectV71.Device.Common.CEnumDefine.EEditFlag)
 						' Candidates are read from DeviceDataB02, but the servers already taken
@@ -137,7 +137,7 @@ Namespace Utility
 				If objIccServerGroupInfo.Index.Equals(CurrentIccServerGroupInfo.Index) = False Then
 					'編集状態判定
 					Select Case (objIccServerGroupInfo.EditFlag)
-						Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Clear, _
+						Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, _
 							 CType(1, DataObjectV71.Device.Common.CEnumDefine.EEditFlag), _
 							 CType(3, DataObjectV71.Device.Common.CEnumDefine.EEditFlag)
 							' 既に選ばれている サーバー選択1を判定
@@ -197,7 +197,7 @@ Namespace Utility
 			For Each objServerGroupInfo As DataObjectV71.Device.UserAuth.Parameter.CServerGroupInfo In objDevice.DeviceDataB02.Authentication.AuthSetting.ServerGroupSetting.ServerGroupInfoList
 				'編集状態判定
 				Select Case (objServerGroupInfo.EditFlag)
-					Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Clear, _
+					Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, _
 						 CType(1, DataObjectV71.Device.Common.CEnumDefine.EEditFlag), _
 						 CType(3, DataObjectV71.Device.Common.CEnumDefine.EEditFlag)
 						ExternalServerItemList.Add(objServerGroupInfo.Index)

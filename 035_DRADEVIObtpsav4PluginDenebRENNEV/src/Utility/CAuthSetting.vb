@@ -107,8 +107,8 @@ Public Class CAuthSetting
         'Validation以外で中断する場合
         If Not SecurityValidator(objAuthSetting, objSecurity, strSecurityErrorResourceList, objSecurityErrorItemList) Then
             ' A security-level rejection leaves strErrorResource empty and reports through the two
-            ' lists and the DownError flag instead.
-            objAuthSetting.EditFlag = CEnumDefine.EEditFlag.DownError
+            ' lists and the OnError flag instead.
+            objAuthSetting.EditFlag = CEnumDefine.EEditFlag.OnError
             Return False
         End If
 

@@ -21,10 +21,10 @@ Namespace Utility
 
                 End If
 
-                ' In the NotUse market area, the kana row keys come first, followed by the
+                ' In the Japanese market area, the kana row keys come first, followed by the
                 ' alphabet groups. Every other area gets only the alphabet groups.
                 Select Case objDeviceInfo.WhatIsMyMarketArea()
-                    Case DataObjectV71.Device.Common.CEnumDefine.MarketAreaType.NotUse
+                    Case DataObjectV71.Device.Common.CEnumDefine.MarketAreaType.Japan
                         .Add(New CComboBoxListItem("Aa", CResource.GetResource("SearchKey_Aa")))
                         .Add(New CComboBoxListItem("Ka", CResource.GetResource("SearchKey_Ka")))
                         .Add(New CComboBoxListItem("Sa", CResource.GetResource("SearchKey_Sa")))

@@ -297,7 +297,7 @@ Namespace Utility
                             ' integers, so zero-padded strings still match.
                             If (.IsEntry Or .IsError) AndAlso _
                                .WhatIsMySendGroup <> objEditGroupAbbr.WhatIsMySendGroup AndAlso _
-                               .WhatIsMySendMode = Device.Common.CEnumDefine.SendModeType.Group AndAlso _
+                               .WhatIsMySendMode = Device.Common.CEnumDefine.SendModeType.GroupAbbr AndAlso _
                                CType(.SendConfiguration.AddressInfo.GroupAbbrNo, Integer) = CType(objEditGroupAbbr.GroupAbbrNo, Integer) Then
                                 CProgramKey.DeleteProgramKey(objProgramKey)
                             End If

@@ -1312,12 +1312,12 @@ Namespace Utility
                         .Add(New CComboBoxListItem("PhotoE", Library.CResource.GetResource("SizeCode_PhotoE", "", "")))
                         .Add(New CComboBoxListItem("PhotoL", Library.CResource.GetResource("SizeCode_PhotoL", "", "")))
 
-                    Case MarketAreaType.Usa
+                    Case MarketAreaType.NorthAmerica
                         .Add(New CComboBoxListItem("In4x6", Library.CResource.GetResource("SizeCode_In4x6", "", "")))
                         .Add(New CComboBoxListItem("In3x5", Library.CResource.GetResource("SizeCode_In3x5", "", "")))
                         .Add(New CComboBoxListItem("In225x325", Library.CResource.GetResource("SizeCode_In225x325", "", "")))
 
-                    Case MarketAreaType.Other
+                    Case MarketAreaType.Europe
                         .Add(New CComboBoxListItem("PostCard4x6", Library.CResource.GetResource("SizeCode_PostCard4x6", "", "")))
                         .Add(New CComboBoxListItem("9x13", Library.CResource.GetResource("SizeCode_9x13", "", "")))
                         .Add(New CComboBoxListItem("10x15", Library.CResource.GetResource("SizeCode_10x15", "", "")))
@@ -1374,12 +1374,12 @@ Namespace Utility
                         .Add(New CComboBoxListItem("PhotoE", Library.CResource.GetResource("SizeCode_PhotoE", "", "")))
                         .Add(New CComboBoxListItem("PhotoL", Library.CResource.GetResource("SizeCode_PhotoL", "", "")))
 
-                    Case MarketAreaType.Usa
+                    Case MarketAreaType.NorthAmerica
                         .Add(New CComboBoxListItem("In4x6", Library.CResource.GetResource("SizeCode_In4x6", "", "")))
                         .Add(New CComboBoxListItem("In3x5", Library.CResource.GetResource("SizeCode_In3x5", "", "")))
                         .Add(New CComboBoxListItem("In225x325", Library.CResource.GetResource("SizeCode_In225x325", "", "")))
 
-                    Case MarketAreaType.Other
+                    Case MarketAreaType.Europe
                         .Add(New CComboBoxListItem("PostCard4x6", Library.CResource.GetResource("SizeCode_PostCard4x6", "", "")))
                         .Add(New CComboBoxListItem("9x13", Library.CResource.GetResource("SizeCode_9x13", "", "")))
                         .Add(New CComboBoxListItem("10x15", Library.CResource.GetResource("SizeCode_10x15", "", "")))
@@ -1631,10 +1631,10 @@ Namespace Utility
             Dim objComboList As New ArrayList
 
             With objComboList
-                ' In the USA the labels become Ledger, Legal and Letter, but the stored values
+                ' In North America the labels become Ledger, Legal and Letter, but the stored values
                 ' stay "A3", "B4" and "A4", so saved data is the same in every region.
                 Select Case objDeviceInfo.WhatIsMyMarketArea
-                    Case MarketAreaType.Usa
+                    Case MarketAreaType.NorthAmerica
                         .Add(New CComboBoxListItem("A3", Library.CResource.GetResource("Ifax_Paper_Ledger", "", "")))
                         .Add(New CComboBoxListItem("B4", Library.CResource.GetResource("Ifax_Paper_Legal", "", "")))
                         .Add(New CComboBoxListItem("A4", Library.CResource.GetResource("Ifax_Paper_Letter", "", "")))

@@ -97,7 +97,7 @@ Public Class CServerGroupInfo
             Dim objEditFlag As CEnumDefine.EEditFlag = objASInfo.EditFlag
             ' Only servers with these edit flags are offered. A server with any other flag never
             ' appears in either list.
-            If objEditFlag = CEnumDefine.EEditFlag.none OrElse objEditFlag = CEnumDefine.EEditFlag.utilized OrElse objEditFlag = CEnumDefine.EEditFlag.notutilized Then
+            If objEditFlag = CEnumDefine.EEditFlag.Registered OrElse objEditFlag = CEnumDefine.EEditFlag.Modified OrElse objEditFlag = CEnumDefine.EEditFlag.Appended Then
                 strServerSelectIndexList.Add(objASInfo.Index)
             End If
         Next
@@ -110,7 +110,7 @@ Public Class CServerGroupInfo
                 ' The current group was skipped above, so its own chosen servers stay in its
                 ' lists. Groups with other edit flags do not hold their servers.
                 Dim objEditFlag As CEnumDefine.EEditFlag = objAIG.EditFlag
-                If objEditFlag = CEnumDefine.EEditFlag.none OrElse objEditFlag = CEnumDefine.EEditFlag.utilized OrElse objEditFlag = CEnumDefine.EEditFlag.notutilized Then
+                If objEditFlag = CEnumDefine.EEditFlag.Registered OrElse objEditFlag = CEnumDefine.EEditFlag.Modified OrElse objEditFlag = CEnumDefine.EEditFlag.Appended Then
                     ' is used on other server group
                     If strServerSelectIndexList.Contains(objAIG.ServerSelect1) Then
                         strServerSelectIndexList.Remove(objAIG.ServerSelect1)
@@ -159,7 +159,7 @@ Public Class CServerGroupInfo
         ElseIf IsDuplicateServerGroupName(objAuthServerGroupInfo, intListIndex, ServerGroupInfoList) Then
             ' Only the duplicate-name and same-server failures mark the entry as newAddItemError.
             ' The other failures leave EditFlag as it was.
-            objAuthServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.newAddItemError
+            objAuthServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.OnError
             strErrorResource = "ValidateError_ServerGroupNameDuplicated"
             ' Tells the form which field to mark as in error.
             Validater.ErrorItem_AUTH_SETTING_AUTHENTICATION_SERVER_GROUP_INFO = Constant.Fixed.AUTH_SETTING_SERVER_GROUP_INFO.ServerGroupName
@@ -172,7 +172,7 @@ Public Class CServerGroupInfo
         ElseIf objAuthServerGroupInfo.ServerSelect1.Equals(objAuthServerGroupInfo.ServerSelect2) Then
             ' ServerSelect1 is known to be set here. Choosing the same server in both selects is
             ' rejected.
-            objAuthServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.newAddItemError
+            objAuthServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.OnError
             strErrorResource = "ValidateError_BothServerSelectionDuplicated"
             Validater.ErrorItem_AUTH_SETTING_AUTHENTICATION_SERVER_GROUP_INFO = Constant.Fixed.AUTH_SETTING_SERVER_GROUP_INFO.ServerSelect2
             Return False

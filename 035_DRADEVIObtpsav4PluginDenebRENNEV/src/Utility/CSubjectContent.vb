@@ -62,9 +62,9 @@ Namespace Utility
             For i As Integer = 0 To objPageNameList.Count - 1
                 If (objPageNameList.Item(i).IsEntry) Then
                     If Not Validator(objPageNameList.Item(i), strError) Then
-                        ' A failed entry is marked EditAdd so it is treated as an edit; entries
+                        ' A failed entry is marked OnError; entries
                         ' that pass keep their flag.
-                        objPageNameList.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EditAdd
+                        objPageNameList.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnError
                     End If
                 End If
             Next

@@ -107,12 +107,12 @@ Public Class UCtlIconListAddress
                         Case CEnumDefine.SendModeType.Ifax
                             GetImageIndex = UCtlIconListAddress.IMAGE_INDEX_Ifax
 
-                        ' NotSet and NoEntry both map to the plain no-entry icon here, unlike the
+                        ' None and NotRegistered both map to the plain no-entry icon here, unlike the
                         ' program-key overload.
-                        Case CEnumDefine.SendModeType.NotSet
+                        Case CEnumDefine.SendModeType.None
 
                             GetImageIndex = UCtlIconListAddress.IMAGE_INDEX_NO_ENTRY
-                        Case CEnumDefine.SendModeType.NoEntry
+                        Case CEnumDefine.SendModeType.NotRegistered
                             GetImageIndex = UCtlIconListAddress.IMAGE_INDEX_NO_ENTRY
                         Case CEnumDefine.SendModeType.SipFax
                             GetImageIndex = UCtlIconListAddress.IMAGE_INDEX_AbbrSipFax
@@ -187,18 +187,18 @@ Public Class UCtlIconListAddress
 
                         ' NotSet gets its own program icon (16) while NoEntry gets the plain one
                         ' (0), so keep the two cases apart.
-                        Case CEnumDefine.SendModeType.NotSet
+                        Case CEnumDefine.SendModeType.None
 
                             GetImageIndex = UCtlIconListAddress.IMAGE_INDEX_ProgramNO_ENTRY
-                        Case CEnumDefine.SendModeType.NoEntry
+                        Case CEnumDefine.SendModeType.NotRegistered
                             GetImageIndex = UCtlIconListAddress.IMAGE_INDEX_NO_ENTRY
                         Case CEnumDefine.SendModeType.SipFax
                             GetImageIndex = UCtlIconListAddress.IMAGE_INDEX_ProgramSipFax
                         Case CEnumDefine.SendModeType.IpAddressFax
                             GetImageIndex = UCtlIconListAddress.IMAGE_INDEX_ProgramIPAddressFax
-                        Case CEnumDefine.SendModeType.Abbrev
+                        Case CEnumDefine.SendModeType.Abbr
                             GetImageIndex = UCtlIconListAddress.IMAGE_INDEX_ProgramAbbr
-                        Case CEnumDefine.SendModeType.Group
+                        Case CEnumDefine.SendModeType.GroupAbbr
                             GetImageIndex = UCtlIconListAddress.IMAGE_INDEX_ProgramGroup
                         Case CEnumDefine.SendModeType.WebDav
                             GetImageIndex = UCtlIconListAddress.IMAGE_INDEX_ProgramWebDav

@@ -119,8 +119,8 @@ Public Class UCtlIconListAuth
         Select Case objAddressRangeInfo.EditFlag
             Case Device.Common.CEnumDefine.EEditFlag.Deleted
                 rtn = IMAGE_INDEX_DELETE
-            ' Unlike tracks and users, All is treated like None here and shows no icon.
-            Case Device.Common.CEnumDefine.EEditFlag.NotRegistered, Device.Common.CEnumDefine.EEditFlag.All
+            ' Unlike tracks and users, an empty packet filter is treated like no entry here and shows no icon.
+            Case Device.Common.CEnumDefine.EEditFlag.NotRegistered, Device.Common.CEnumDefine.EEditFlag.EmptyPacketFilterData
                 rtn = IMAGE_INDEX_NO_ENTRY
             Case Else
                 rtn = IMAGE_INDEX_PacketFiltering
@@ -145,7 +145,7 @@ Public Class UCtlIconListAuth
         Select Case objEditFlag
             Case Device.Common.CEnumDefine.EEditFlag.Deleted
                 rtn = IMAGE_INDEX_DELETE
-            Case Device.Common.CEnumDefine.EEditFlag.NotRegistered, Device.Common.CEnumDefine.EEditFlag.All
+            Case Device.Common.CEnumDefine.EEditFlag.NotRegistered, Device.Common.CEnumDefine.EEditFlag.EmptyPacketFilterData
                 rtn = IMAGE_INDEX_NO_ENTRY
             Case Else
                 rtn = IMAGE_INDEX_PacketFiltering
