@@ -132,7 +132,7 @@ Namespace Utility
         ''' <summary>
         ''' Validates imported keys in place. Only keys with IsEntry are checked, and the
         ''' colour-model and "None" checks are disabled for import. A failing key is flagged
-        ''' Import_Error_Entry; a passing key keeps its current flag.
+        ''' OnError; a passing key keeps its current flag.
         ''' </summary>
         Public Shared Sub ImportDataValidator(ByVal objProgramKeyCollection As DataObjectV71.Device.Address.CProgramKeyCollection, ByVal sUseBoxID As String, ByVal devDate As String, ByVal IsPrefixSuffix As Boolean)
             ' One string is shared across iterations. Validator clears it at the start of each
@@ -143,7 +143,7 @@ Namespace Utility
                 With objProgramKey
                     If .IsEntry Then
                         If Not Validator(objProgramKey, strErrorResource, sUseBoxID, False, devDate, IsPrefixSuffix) Then
-                            .EditFlag = EEditFlag.Import_Error_Entry
+                            .EditFlag = EEditFlag.OnError
                         End If
                     End If
                 End With
@@ -152,7 +152,7 @@ Namespace Utility
 
         ''' <summary>
         ''' A key counts as an entry only with one of the three entry flags. Every other flag counts
-        ''' as empty, including Change_Empty and the import-error flags. For example, 100 keys with
+        ''' as empty, including Deleted and the error flags. For example, 100 keys with
         ''' 70 entries give intEmptyCount = 30.
         ''' </summary>
         Public Shared Sub DataCount(ByVal objProgramKeyCollection As DataObjectV71.Device.Address.CProgramKeyCollection, ByRef intEntryCount As Integer, _
@@ -164,7 +164,7 @@ Namespace Utility
 
             For Each objItem As DataObjectV71.Device.Address.CProgramKey In objProgramKeyCollection
                 Select Case objItem.EditFlag
-                    Case EEditFlag.Non_Change_Entry, EEditFlag.New_Entry, EEditFlag.Change_Entry
+                    Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
                         intEntryCount += 1
                     Case Else
                 End Select
@@ -244,14 +244,14 @@ Namespace Utility
 
                             ' The flag is read before SetDefault so the new flag is decided from
                             ' the key's state before the reset. A key holding an unsent change
-                            ' becomes Change_Empty; any other key becomes Empty.
+                            ' becomes Deleted; any other key becomes NotRegistered.
                             intEditFlag = objItem.EditFlag
                             objItem.SetDefault(False)
 
-                            If intEditFlag = EEditFlag.Change_Entry Then
-                                objItem.EditFlag = EEditFlag.Change_Empty
+                            If intEditFlag = EEditFlag.Modified Then
+                                objItem.EditFlag = EEditFlag.Deleted
                             Else
-                                objItem.EditFlag = EEditFlag.Empty
+                                objItem.EditFlag = EEditFlag.NotRegistered
                             End If
                         End If
                     End If
@@ -325,14 +325,14 @@ Namespace Utility
                             Dim intEditFlag As EEditFlag
 
                             ' The flag is captured before SetDefault, so a key with pending
-                            ' changes becomes Change_Empty rather than Empty.
+                            ' changes becomes Deleted rather than NotRegistered.
                             intEditFlag = objItem.EditFlag
                             objItem.SetDefault(False)
 
-                            If intEditFlag = EEditFlag.Change_Entry Then
-                                objItem.EditFlag = EEditFlag.Change_Empty
+                            If intEditFlag = EEditFlag.Modified Then
+                                objItem.EditFlag = EEditFlag.Deleted
                             Else
-                                objItem.EditFlag = EEditFlag.Empty
+                                objItem.EditFlag = EEditFlag.NotRegistered
                             End If
                         End If
                     End If
@@ -427,7 +427,7 @@ Namespace Utility
                                 .Add(New CComboBoxListItem("Tiff", Library.CResource.GetResource("FaxIfaxType_Tiff", "", "")))
                             Case SendModeType.SipFax, SendModeType.IPAddressFax
                                 Select Case objProgramKey.WhatIsMyTargetModel
-                                    Case TargetModelType.MONO_GRAY
+                                    Case TargetModelType.Monochrome
                                         .Add(New CComboBoxListItem("Tiff", Library.CResource.GetResource("FaxIfaxType_Tiff", "", "")))
                                     Case TargetModelType.COLOR
                                         .Add(New CComboBoxListItem("Pdf", Library.CResource.GetResource("ScanFaxType_Pdf", "", "")))
@@ -1580,20 +1580,20 @@ Namespace Utility
 
         ''' <summary>
         ''' Maps each entry flag to its empty counterpart. An unsent change or import error becomes
-        ''' Change_Empty, so the deletion is still written to the device. Keys already Empty or
-        ''' Change_Empty keep their flag. Only the name is cleared; other settings stay on the key.
+        ''' Deleted, so the deletion is still written to the device. Keys already NotRegistered or
+        ''' Deleted keep their flag. Only the name is cleared; other settings stay on the key.
         ''' </summary>
         Public Shared Sub DeleteProgramKey(ByVal objProgramKey As DataObjectV71.Device.Address.CProgramKey)
             With objProgramKey
                 Select Case .EditFlag
-                    Case EEditFlag.Non_Change_Entry, EEditFlag.New_Entry
-                        .EditFlag = EEditFlag.Empty
+                    Case EEditFlag.Registered, EEditFlag.Appended
+                        .EditFlag = EEditFlag.NotRegistered
 
-                    Case EEditFlag.Change_Entry
-                        .EditFlag = EEditFlag.Change_Empty
+                    Case EEditFlag.Modified
+                        .EditFlag = EEditFlag.Deleted
 
-                    Case EEditFlag.Import_Error_Entry, EEditFlag.Import_Error_Empty
-                        .EditFlag = EEditFlag.Change_Empty
+                    Case EEditFlag.OnError, EEditFlag.RegisterError
+                        .EditFlag = EEditFlag.Deleted
                 End Select
                 .Name = ""
 

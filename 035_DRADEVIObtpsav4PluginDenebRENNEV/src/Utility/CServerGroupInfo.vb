@@ -77,7 +77,7 @@ Public Class CServerGroupInfo
         Dim objAuthServerGroupInfo As New CServerGroupInfo
         ' Item 0 lets the user choose no second server. It matches the "0" that
         ' CreateServerSelectItemList treats as an empty ServerSelect2.
-        ServerSelect2ItemList.Add(New CComboBoxListItem(0, CStr(0)))
+        ServerSelect2ItemList.Add(New CComboBoxListItem(CStr(0), CStr(0)))
         ServerSelect2ItemList = objAuthServerGroupInfo.CreateServerSelectItemList(objDevice, CurrentServerGroupInfo, ServerSelect2ItemList)
         Return ServerSelect2ItemList
     End Function
@@ -131,7 +131,7 @@ Public Class CServerGroupInfo
             For Each objAuthServerIndex As String In strServerSelectIndexList
                 ' Each index must be an integer string, or CInt throws. Example: servers 1 to 4,
                 ' with another group using 2 and 3, give items 1 and 4.
-                .Add(New CComboBoxListItem(CInt(objAuthServerIndex), objAuthServerIndex))
+                .Add(New CComboBoxListItem(CStr(CInt(objAuthServerIndex)), objAuthServerIndex))
             Next
         End With
         Return aryServerSelect1List
