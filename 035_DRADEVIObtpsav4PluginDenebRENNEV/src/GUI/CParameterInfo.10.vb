@@ -584,17 +584,17 @@ Namespace GUI
         Public Function IsServerSetting(ByVal objAuthSetting As DataObjectV71.Device.UserAuth.CAuthSetting) As Boolean
             Dim bFlg As Boolean = False
 
-            ' Both case groups give True and differ only in the kind of server. ADFS_Kerberos is
-            ' not listed, so it returns False here, although DoAuthLdapServerSetting and
+            ' Both case groups give True and differ only in the kind of server. DeviceServerTrackWith
+            ' is not listed, so it returns False here, although DoAuthLdapServerSetting and
             ' DoPrintEasyAuthentication accept it.
             Select Case objAuthSetting.AuthenticateMode
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.Domain, _
-                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.LDAP, _
-                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.NTLM
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.Server, _
+                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.ServerTrack, _
+                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.ServerTrackWith
                     bFlg = True
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.ExternalServer, _
-                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.KerberosServer, _
-                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.ADFS_NTLM
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.MiddleServer, _
+                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.DeviceServer, _
+                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.DeviceServerTrack
                     bFlg = True
                 Case Else
                     bFlg = False
@@ -611,12 +611,12 @@ Namespace GUI
         ByVal objAuthSetting As DataObjectV71.Device.UserAuth.CAuthSetting, _
         ByVal objAuthDeviceSetting As DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting) As Boolean
             Select Case objAuthSetting.AuthenticateMode
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.Domain, _
-                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.KerberosServer, _
-                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.NTLM, _
-                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.LDAP, _
-                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.ADFS_Kerberos, _
-                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.ADFS_NTLM
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.Server, _
+                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.DeviceServer, _
+                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.ServerTrackWith, _
+                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.ServerTrack, _
+                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.DeviceServerTrackWith, _
+                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.DeviceServerTrack
                     If objAuthDeviceSetting.DeviceAuthMethod = "CardAuth" Then
                         Return True
                     End If
@@ -635,12 +635,12 @@ Namespace GUI
         Public Function DoPrintEasyAuthentication( _
         ByVal objAuthSetting As DataObjectV71.Device.UserAuth.CAuthSetting) As Boolean
             Select Case objAuthSetting.AuthenticateMode
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.Domain, _
-                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.KerberosServer, _
-                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.NTLM, _
-                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.LDAP, _
-                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.ADFS_Kerberos, _
-                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.ADFS_NTLM
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.Server, _
+                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.DeviceServer, _
+                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.ServerTrackWith, _
+                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.ServerTrack, _
+                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.DeviceServerTrackWith, _
+                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.DeviceServerTrack
                     If objAuthSetting.PrintEasyAuthentication.IsEnable = True Then
                         Return True
                     End If

@@ -17,7 +17,7 @@ Partial Public Class CParameterInfo
 #Region "Checking AuthenticationSetting"
 
     ''' <summary>
-    ''' Returns False only for None, UserLimit and CardOrUserLimitCode. Every other mode, including
+    ''' Returns False only for None, MiddleServer and ErrorMode. Every other mode, including
     ''' any value added to the enum later, returns True through Case Else, and objAuthMode is never
     ''' read.
     ''' </summary>
@@ -25,29 +25,29 @@ Partial Public Class CParameterInfo
         Select Case objAuthSetting.SimpleAuthenticateMode_MideVan
             Case CAuthSetting.EAuthModeSimple_MideVan.None
                 Return False
-            Case CAuthSetting.EAuthModeSimple_MideVan.Password
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuth
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.External
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.UserLimitCode
+            Case CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.UserNameCode
+            Case CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.UserLimit
+            Case CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                 Return False
-            Case CAuthSetting.EAuthModeSimple_MideVan.UserNameOnly
+            Case CAuthSetting.EAuthModeSimple_MideVan.Server
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.UserNameNumber
+            Case CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.UserNameCardColor
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.LdapOneStar
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.LdapThreeStars
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.CardPinCode
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.CardOrUserLimitCode
+            Case CAuthSetting.EAuthModeSimple_MideVan.ErrorMode
                 Return False
             Case Else
                 Return True
@@ -55,36 +55,36 @@ Partial Public Class CParameterInfo
     End Function
 
     ''' <summary>
-    ''' Unlike DoAuthSetting, UserLimit counts as applying here. Only None and CardOrUserLimitCode
+    ''' Unlike DoAuthSetting, MiddleServer counts as applying here. Only None and ErrorMode
     ''' are rejected outright, and any mode not listed falls through to objAuthMode.AuthType.
     ''' </summary>
     Public Function DoAuthSetting_MideVan(ByVal objAuthSetting As Device.UserAuth.CAuthSetting, ByVal objAuthMode As Device.UserAuth.Parameter.CAuthMode) As Boolean
         Select Case objAuthSetting.SimpleAuthenticateMode_MideVan
             Case CAuthSetting.EAuthModeSimple_MideVan.None
                 Return False
-            Case CAuthSetting.EAuthModeSimple_MideVan.Password
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuth
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.External
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.UserLimitCode
+            Case CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.UserNameCode
+            Case CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.UserLimit
+            Case CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.UserNameOnly
+            Case CAuthSetting.EAuthModeSimple_MideVan.Server
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.UserNameNumber
+            Case CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.UserNameCardColor
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.LdapOneStar
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.LdapThreeStars
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.CardPinCode
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.CardOrUserLimitCode
+            Case CAuthSetting.EAuthModeSimple_MideVan.ErrorMode
                 Return False
             Case Else
                 ' Only unlisted simple modes read objAuthMode, so a Nothing objAuthMode throws
