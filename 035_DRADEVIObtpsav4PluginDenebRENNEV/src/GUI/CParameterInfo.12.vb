@@ -115,19 +115,19 @@ Partial Public Class CParameterInfo
     '******************************************************************************
     Public Function GetServerTypeName(ByVal objAuthenticationServerInfo As CAuthenticationServerInfo) As String
 
-        ' myServerType must hold at least four names in the order Active Directory, LDAP, Windows
-        ' domain, Kerberos. A shorter array throws IndexOutOfRangeException here.
+        ' myServerType must hold at least four names in the order Active Directory, LDAP, NTLM,
+        ' NTLMv2. A shorter array throws IndexOutOfRangeException here.
         With objAuthenticationServerInfo
             If .IsExist() = True Then
                 'サーバータイプ
                 Select Case .WhatIsMyServerType()
                     Case CEnumDefine.AuthServerType.ActiveDirectory
                         Return (myServerType(0))
-                    Case CEnumDefine.AuthServerType.LdapServer
+                    Case CEnumDefine.AuthServerType.Ldap
                         Return (myServerType(1))
-                    Case CEnumDefine.AuthServerType.WindowsDomainServer
+                    Case CEnumDefine.AuthServerType.Ntlm
                         Return (myServerType(2))
-                    Case CEnumDefine.AuthServerType.KerberosServer
+                    Case CEnumDefine.AuthServerType.Ntlmv2
                         Return (myServerType(3))
                     Case Else
                         Return ("")

@@ -385,14 +385,14 @@ Public Class CAuthSetting
 
             End If
         End If
-        ' This runs after the UserAndTrack conversion for every mode. UserList takes the full
-        ' MaxEntry, these two modes take 0, and any other mode keeps its value. It is skipped when
+        ' This runs after the UserAuthAndTrack conversion for every mode. UserAuth (users only) takes the
+        ' full MaxEntry, the two track-only modes take 0, and any other mode keeps its value. It is skipped when
         ' AssignedAuthUser is not numeric, because the parse check has already left the method.
         Select Case targetauthsettingdata.SimpleAuthenticateMode
-            Case UserAuth.CAuthSetting.EAuthModeSimple.UserList
+            Case UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                 targetauthsettingdata.AuthMode.AssignedAuthUser = objAuthentication.AuthCapability.MaxEntry
-            Case UserAuth.CAuthSetting.EAuthModeSimple.PrinterAndListControl, _
-                 UserAuth.CAuthSetting.EAuthModeSimple.DocumentControl
+            Case UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount, _
+                 UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                 targetauthsettingdata.AuthMode.AssignedAuthUser = "0"
         End Select
 

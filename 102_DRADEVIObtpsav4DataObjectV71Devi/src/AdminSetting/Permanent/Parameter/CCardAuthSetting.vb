@@ -63,6 +63,9 @@ Namespace AdminSetting.Permanent.Parameter
             End Set
         End Property
 
+        ''' <summary>The number of digits of a user's PIN with card-plus-PIN authentication (plug-in 035 checks it).</summary>
+        Public Property PinCodeDigit() As String = ""
+
         Public Property CardType() As String
             Get
                 Return myCardType
@@ -171,6 +174,7 @@ Namespace AdminSetting.Permanent.Parameter
                 .EnableCardTypeList = Me.EnableCardTypeList.Copy
                 .UsbDeviceIdentification = Me.UsbDeviceIdentification.Copy
                 .MultiCardTypeSelectEnable = Me.MultiCardTypeSelectEnable
+                .PinCodeDigit = Me.PinCodeDigit
             End With
             Return objInfo
         End Function
