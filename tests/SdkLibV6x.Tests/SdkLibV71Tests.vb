@@ -90,9 +90,11 @@ Public Class SdkLibV71Tests
                                      ' talks to a device without SSL, and the answer is OK.
                                      Using parent As New System.Windows.Forms.Form With {.ShowInTaskbar = False}
                                          Dim answer As New System.Windows.Forms.Timer With {.Interval = 100}
+                                         Dim answered As New List(Of System.Windows.Forms.Form)
                                          AddHandler answer.Tick, Sub()
                                                                      For Each open As DRADEVIO.bt.psa.v4.SdkLibV71.Gui.FSSLNone In System.Windows.Forms.Application.OpenForms.OfType(Of DRADEVIO.bt.psa.v4.SdkLibV71.Gui.FSSLNone)().ToList()
                                                                          open.DialogResult = System.Windows.Forms.DialogResult.OK
+                                                                         answered.Add(open)
                                                                      Next
                                                                  End Sub
                                          Dim failure As Exception = Nothing
@@ -111,6 +113,8 @@ Public Class SdkLibV71Tests
                                                                   End Sub
                                          System.Windows.Forms.Application.Run(parent)
                                          answer.Dispose()
+                                         ' The task leaves its dialogs undisposed; they go on this thread, not in a finalizer (Mono crashed there).
+                                         answered.ForEach(Sub(dialog) dialog.Dispose())
                                          If failure IsNot Nothing Then Throw failure
                                      End Using
                                  End Sub)
