@@ -1,6 +1,11 @@
+' Shared with SdkLibV65, which compiles this file with SDKLIBV65 defined.
 Imports System.IO
 
+#If SDKLIBV65 Then
+Namespace SdkLibV65
+#Else
 Namespace SdkLibV64
+#End If
 Public Class CWsdlController
 
 #Region "他のフォルダに存在するいずれかの項目をコピーする処理を追加"

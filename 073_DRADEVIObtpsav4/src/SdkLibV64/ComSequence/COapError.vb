@@ -1,4 +1,9 @@
+' Shared with SdkLibV65, which compiles this file with SDKLIBV65 defined.
+#If SDKLIBV65 Then
+Namespace SdkLibV65.ComSequence
+#Else
 Namespace SdkLibV64.ComSequence
+#End If
     ''' <summary>OpenApiエラーコードの定義</summary>
     Public Class COapError
         ''' <summary>

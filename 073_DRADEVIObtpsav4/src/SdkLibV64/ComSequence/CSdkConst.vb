@@ -1,4 +1,9 @@
+' Shared with SdkLibV65, which compiles this file with SDKLIBV65 defined.
+#If SDKLIBV65 Then
+Namespace SdkLibV65.ComSequence
+#Else
 Namespace SdkLibV64.ComSequence
+#End If
     ''' <summary>SDKのバージョンを示す</summary>
     Public Class CSdkConst
         ' Define 

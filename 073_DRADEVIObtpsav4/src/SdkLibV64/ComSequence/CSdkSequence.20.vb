@@ -1,8 +1,13 @@
+' Shared with SdkLibV65, which compiles this file with SDKLIBV65 defined.
 Imports DRADEVIO.bt.psa.v4.Utility
 Imports DRADEVIO.OpenAPISDK.BaseLayer.AppRequest
 Imports System.Collections.Specialized
 
+#If SDKLIBV65 Then
+Namespace SdkLibV65.ComSequence
+#Else
 Namespace SdkLibV64.ComSequence
+#End If
     Partial Public MustInherit Class CSdkSequence
 
 #Region "メンバー変数"

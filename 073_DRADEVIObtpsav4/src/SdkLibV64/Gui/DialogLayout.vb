@@ -1,7 +1,16 @@
+' Shared with SdkLibV65, which compiles this file with SDKLIBV65 defined.
 Imports System.Windows.Forms
+#If SDKLIBV65 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV65.Logger
+#Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV64.Logger
+#End If
 
+#If SDKLIBV65 Then
+Namespace SdkLibV65.Gui
+#Else
 Namespace SdkLibV64.Gui
+#End If
 
     ''' <summary>
     ''' 確認ダイアログ共通の配置: 機器情報のラベル、入力欄、ボタンを上から順に並べ、

@@ -1,9 +1,22 @@
+' Shared with SdkLibV65, which compiles this file with SDKLIBV65 defined.
 Imports System.Threading
 Imports System.Windows.Forms
+#If SDKLIBV65 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV65.ComSequence
+#Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV64.ComSequence
+#End If
+#If SDKLIBV65 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV65.Logger
+#Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV64.Logger
+#End If
 
+#If SDKLIBV65 Then
+Namespace SdkLibV65.Gui
+#Else
 Namespace SdkLibV64.Gui
+#End If
 
     ''' <summary>
     ''' 通信中のモーダル進捗画面: 表示されると ComExecutable.Execute を別スレッドで実行し、

@@ -1,6 +1,11 @@
+' Shared with SdkLibV65, which compiles this file with SDKLIBV65 defined.
 Imports System.Windows.Forms
 
+#If SDKLIBV65 Then
+Namespace SdkLibV65.Gui
+#Else
 Namespace SdkLibV64.Gui
+#End If
 
     ''' <summary>
     ''' SSL なし通信の確認画面: 機器を示し、OK で SSL なしのまま続ける。

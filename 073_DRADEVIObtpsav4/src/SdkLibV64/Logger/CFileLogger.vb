@@ -1,7 +1,12 @@
+' Shared with SdkLibV65, which compiles this file with SDKLIBV65 defined.
 Imports System.IO
 Imports System.Text
 
+#If SDKLIBV65 Then
+Namespace SdkLibV65.Logger
+#Else
 Namespace SdkLibV64.Logger
+#End If
 
     ''' <summary>
     ''' ログフォルダのファイルへ追記するロガー。Close 後の出力は同じファイルを開き直して追記する。

@@ -1,4 +1,9 @@
+' Shared with SdkLibV65, which compiles this file with SDKLIBV65 defined.
+#If SDKLIBV65 Then
+Namespace SdkLibV65.Logger
+#Else
 Namespace SdkLibV64.Logger
+#End If
 
     Public Class CLogUtility
 

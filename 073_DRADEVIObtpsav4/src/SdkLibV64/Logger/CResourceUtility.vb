@@ -1,10 +1,15 @@
+' Shared with SdkLibV65, which compiles this file with SDKLIBV65 defined.
 Imports System.Windows.Forms
 Imports System.Reflection
 Imports System.Text.RegularExpressions
 
 Imports Resources = DRADEVIO.bt.psa.v4.My.Resources
 
+#If SDKLIBV65 Then
+Namespace SdkLibV65.Logger
+#Else
 Namespace SdkLibV64.Logger
+#End If
 
     ''' <summary>
     '''ログメッセージに表示する文字列を作成するクラス。
@@ -65,7 +70,11 @@ Namespace SdkLibV64.Logger
         ''' Ends with a dot so a message id can be appended directly, e.g. "E01" gives
         ''' "DRADEVIO.bt.psa.v4.SdkLibV64.Message.E01".
         ''' </summary>
+#If SDKLIBV65 Then
+        Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.SdkLibV65.Message."
+#Else
         Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.SdkLibV64.Message."
+#End If
 
         ''' <summary>
         ''' A control whose Name ends in "_No" keeps its designer text, but its tooltip is still

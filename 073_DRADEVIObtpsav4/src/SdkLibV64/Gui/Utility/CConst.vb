@@ -1,4 +1,9 @@
+' Shared with SdkLibV65, which compiles this file with SDKLIBV65 defined.
+#If SDKLIBV65 Then
+Namespace SdkLibV65.Gui.Utility
+#Else
 Namespace SdkLibV64.Gui.Utility
+#End If
 
     ''' <summary>
     ''' Constants that the bulk-copy task reads.

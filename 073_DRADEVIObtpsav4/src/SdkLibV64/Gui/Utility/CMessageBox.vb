@@ -1,7 +1,16 @@
+' Shared with SdkLibV65, which compiles this file with SDKLIBV65 defined.
 Imports System.Windows.Forms
+#If SDKLIBV65 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV65.Logger
+#Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV64.Logger
+#End If
 
+#If SDKLIBV65 Then
+Namespace SdkLibV65.Gui.Utility
+#Else
 Namespace SdkLibV64.Gui.Utility
+#End If
 
     ''' <summary>
     ''' メッセージID(リソース DRADEVIO.bt.psa.v4.SdkLibV64.Message.&lt;ID&gt;)のメッセージボックス。

@@ -1,0 +1,96 @@
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+
+Imports DRADEVIO.bt.psa.v4.DataObjectV65
+Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.AdminSetting.Permanent
+
+Imports DRADEVIO.bt.psa.v4.SdkLibV65.Gui
+Imports DRADEVIO.bt.psa.v4.SdkLibV65.ComSequence
+
+
+Namespace SdkLibV65.PublicInterface
+    ''' <summary>
+    ''' Reads the device date and time through a modal progress dialog; read DateTimeSetting after
+    ''' Execute.
+    ''' </summary>
+    Public Class CGetDateTimeController
+
+
+        Private m_DeviceManagementInfo As CDeviceManagementInfo
+
+        Private m_LogFolderPath As String
+
+        Private m_DataFolderPath As String
+
+        Private m_ComExecutable As IComExecutable
+
+        Private m_ParentForm As System.Windows.Forms.Form
+
+        Public Sub New(ByVal _LogFolderPath As String, ByVal _DataFolderPath As String, ByVal _CryptoKey As String, ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _ParentForm As System.Windows.Forms.Form, Optional ByVal _ConfirmPassword As Boolean = False, Optional ByVal _ConfirmSsl As Boolean = False)
+            m_LogFolderPath = _LogFolderPath
+            m_DataFolderPath = _DataFolderPath
+            m_ParentForm = _ParentForm
+
+            ' Only the two folder paths reach this sequence; the key and confirm flags are not
+            ' passed on.
+            m_ComExecutable = New CDateTimeGetSequence(_LogFolderPath, m_DataFolderPath)
+
+            m_ComExecutable.DeviceManagementInfo = _DeviceManagementInfo
+
+        End Sub
+
+        Public Sub Execute()
+            Dim pro As New FCommonProgress()
+            pro.ComExecutable = m_ComExecutable
+
+            System.Windows.Forms.Application.DoEvents()
+            ' A Nothing parent shows the dialog without an explicit owner.
+            pro.ShowDialog(m_ParentForm)
+        End Sub
+
+#Region "戻り値関連"
+
+        Public ReadOnly Property DeviceManagementInfo() As CDeviceManagementInfo
+            Get
+                Return m_ComExecutable.DeviceManagementInfo
+            End Get
+
+        End Property
+
+
+        Public ReadOnly Property LoadResult() As Boolean
+            Get
+                Return m_ComExecutable.ExecuteResult
+            End Get
+        End Property
+
+
+        Public ReadOnly Property LastError() As CSdkSequence.ESDKLIBERROR
+            Get
+                Return m_ComExecutable.LastErrorInfo
+            End Get
+        End Property
+
+
+        Public ReadOnly Property LastSdkError() As Integer
+            Get
+                ' Same value as LastError, returned as an integer.
+                Return m_ComExecutable.LastErrorInfo
+            End Get
+        End Property
+
+#End Region
+
+        Public Property DateTimeSetting As CDateTimeSetting
+            Get
+                ' Returns a copy from DeviceDataB02, so edits by the caller do not change the
+                ' loaded device; Device must have been filled by Execute.
+                Return m_ComExecutable.Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.DateTimeSetting.Copy
+            End Get
+            Set(value As CDateTimeSetting)
+                ' Stores the given object itself, not a copy.
+                m_ComExecutable.Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.DateTimeSetting = value
+            End Set
+        End Property
+
+    End Class
+End Namespace
