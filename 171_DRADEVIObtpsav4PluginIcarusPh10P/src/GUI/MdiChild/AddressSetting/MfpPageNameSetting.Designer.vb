@@ -1,6 +1,6 @@
 Namespace GUI.MdiChild.AddressSetting
 Partial Class MfpPageNameSetting
-    Inherits DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.AbstractMfpView
+    Inherits DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.MdiChild.AbstractMfpView
 
     'UserControl overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -11,7 +11,7 @@ Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Utility
 
 Namespace GUI.MdiChild.AddressSetting
     Public Class MfpPageNameSetting
-        Inherits DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.AbstractMfpView
+        Inherits DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.MdiChild.AbstractMfpView
 
 
 #Region "Constant Definition"
