@@ -280,7 +280,7 @@ Public Class MfpTextSetting
     ''' <history>
     ''' 2010/05/28　新規作成
     ''' </history>
-    Default Private Property GetObject(ByVal intObjectIndex As Integer) As Device.AdminSetting.Permanent.Parameter.CContentSetting
+    Private Property GetObject(ByVal intObjectIndex As Integer) As Device.AdminSetting.Permanent.Parameter.CContentSetting
 
         Get
 

@@ -14,7 +14,7 @@ Namespace GUI.MdiChild.AddressSetting
         Public Sub New( _
             ByVal _DeviceManagementInfo As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo, _
             ByVal _DeviceInfo As CDevice, _
-            ByVal _ParameterInfo As Library.CParameterInfo _
+            ByVal _ParameterInfo As GUI.CParameterInfo _
             )
             MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)
 
@@ -403,8 +403,8 @@ Namespace GUI.MdiChild.AddressSetting
                 SetEnabledPasteButton(False)
             ElseIf lstGroup.SelectedItems.Count = 1 Then
 
-                Dim objDataEmptyAll, objDataEmptyUnder As Library.CParameterInfo.DataEmptyStatus
-                Dim objDataExist As Library.CParameterInfo.DataExistStatus
+                Dim objDataEmptyAll, objDataEmptyUnder As GUI.CParameterInfo.DataEmptyStatus
+                Dim objDataExist As GUI.CParameterInfo.DataExistStatus
                 Dim bolAllEdited As Boolean
                 GetSelectedRowStatus(objDataEmptyAll, objDataEmptyUnder, objDataExist, bolAllEdited)
                 With SelectedObject(0)
@@ -436,8 +436,8 @@ Namespace GUI.MdiChild.AddressSetting
                     End If
                 End With
             Else
-                Dim objDataEmptyAll, objDataEmptyUnder As Library.CParameterInfo.DataEmptyStatus
-                Dim objDataExist As Library.CParameterInfo.DataExistStatus
+                Dim objDataEmptyAll, objDataEmptyUnder As GUI.CParameterInfo.DataEmptyStatus
+                Dim objDataExist As GUI.CParameterInfo.DataExistStatus
                 Dim bolAllEdited As Boolean
                 GetSelectedRowStatus(objDataEmptyAll, objDataEmptyUnder, objDataExist, bolAllEdited)
 
@@ -465,9 +465,9 @@ Namespace GUI.MdiChild.AddressSetting
         ''' <param name="objDataExist"></param>
         ''' <param name="bolAllEdited"></param>
         ''' <remarks></remarks>
-        Private Sub GetSelectedRowStatus(ByRef objDataEmptyAll As Library.CParameterInfo.DataEmptyStatus, _
-                                         ByRef objDataEmptyUnder As Library.CParameterInfo.DataEmptyStatus, _
-                                         ByRef objDataExist As Library.CParameterInfo.DataExistStatus, _
+        Private Sub GetSelectedRowStatus(ByRef objDataEmptyAll As GUI.CParameterInfo.DataEmptyStatus, _
+                                         ByRef objDataEmptyUnder As GUI.CParameterInfo.DataEmptyStatus, _
+                                         ByRef objDataExist As GUI.CParameterInfo.DataExistStatus, _
                                          ByRef bolAllEdited As Boolean)
             Dim edittedDataCount As Integer = 0
             Dim existDataCount As Integer = 0
@@ -486,15 +486,15 @@ Namespace GUI.MdiChild.AddressSetting
             ' myEmptyCount is the free count for the whole collection from the last GetDataCount.
             ' If 3 registered entries are selected and 2 are free, copy is disabled.
             If existDataCount > myEmptyCount Then
-                objDataEmptyAll = Library.CParameterInfo.DataEmptyStatus.LimitOver
+                objDataEmptyAll = GUI.CParameterInfo.DataEmptyStatus.LimitOver
             Else
-                objDataEmptyAll = Library.CParameterInfo.DataEmptyStatus.Normal
+                objDataEmptyAll = GUI.CParameterInfo.DataEmptyStatus.Normal
             End If
 
             If existDataCount = 0 Then
-                objDataExist = Library.CParameterInfo.DataExistStatus.NoEntryData
+                objDataExist = GUI.CParameterInfo.DataExistStatus.NoEntryData
             Else
-                objDataExist = Library.CParameterInfo.DataExistStatus.ExistEntryData
+                objDataExist = GUI.CParameterInfo.DataExistStatus.ExistEntryData
             End If
 
             ' Multi-edit is offered only when every selected entry is IsEntry.
@@ -515,9 +515,9 @@ Namespace GUI.MdiChild.AddressSetting
             Next
 
             If myGroupAbbrCopyCollection.Count > emptyDataCount Then
-                objDataEmptyUnder = Library.CParameterInfo.DataEmptyStatus.LimitOver
+                objDataEmptyUnder = GUI.CParameterInfo.DataEmptyStatus.LimitOver
             Else
-                objDataEmptyUnder = Library.CParameterInfo.DataEmptyStatus.Normal
+                objDataEmptyUnder = GUI.CParameterInfo.DataEmptyStatus.Normal
             End If
         End Sub
 
@@ -527,12 +527,12 @@ Namespace GUI.MdiChild.AddressSetting
         ''' <param name="objDataExist"></param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Private Function IsExistRegistedData(ByVal objDataExist As Library.CParameterInfo.DataExistStatus) As Boolean
+        Private Function IsExistRegistedData(ByVal objDataExist As GUI.CParameterInfo.DataExistStatus) As Boolean
             ' Any other value falls out of the Select, and the function returns False.
             Select Case objDataExist
-                Case Is = Library.CParameterInfo.DataExistStatus.NoEntryData
+                Case Is = GUI.CParameterInfo.DataExistStatus.NoEntryData
                     Return False
-                Case Is = Library.CParameterInfo.DataExistStatus.ExistEntryData
+                Case Is = GUI.CParameterInfo.DataExistStatus.ExistEntryData
                     Return True
             End Select
         End Function
@@ -543,12 +543,12 @@ Namespace GUI.MdiChild.AddressSetting
         ''' <param name="objDataEmpty"></param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Private Function IsEmptyPastedData(ByVal objDataEmpty As Library.CParameterInfo.DataEmptyStatus) As Boolean
+        Private Function IsEmptyPastedData(ByVal objDataEmpty As GUI.CParameterInfo.DataEmptyStatus) As Boolean
             ' Any other value falls out of the Select, and the function returns False.
             Select Case objDataEmpty
-                Case Is = Library.CParameterInfo.DataEmptyStatus.LimitOver
+                Case Is = GUI.CParameterInfo.DataEmptyStatus.LimitOver
                     Return False
-                Case Is = Library.CParameterInfo.DataEmptyStatus.Normal
+                Case Is = GUI.CParameterInfo.DataEmptyStatus.Normal
                     Return True
             End Select
         End Function
@@ -559,15 +559,15 @@ Namespace GUI.MdiChild.AddressSetting
         ''' <param name="objDataEmpty"></param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Private Function IsExistCopyData(ByVal objDataEmpty As Library.CParameterInfo.DataEmptyStatus) As Boolean
+        Private Function IsExistCopyData(ByVal objDataEmpty As GUI.CParameterInfo.DataEmptyStatus) As Boolean
             ' An empty copy buffer disables paste regardless of free space.
             If myGroupAbbrCopyCollection.Count = 0 Then
                 Return False
             End If
             Select Case objDataEmpty
-                Case Is = Library.CParameterInfo.DataEmptyStatus.LimitOver
+                Case Is = GUI.CParameterInfo.DataEmptyStatus.LimitOver
                     Return False
-                Case Is = Library.CParameterInfo.DataEmptyStatus.Normal
+                Case Is = GUI.CParameterInfo.DataEmptyStatus.Normal
                     Return True
             End Select
         End Function

@@ -275,7 +275,7 @@ Namespace GUI.MdiChild.AddressSetting
         ''' オブジェクト配列
         ''' </summary>
         ''' -----------------------------------------------------------------------------
-        Default Private Property GetObject(ByVal intObjectIndex As Integer) As CProgramPageName
+        Private Property GetObject(ByVal intObjectIndex As Integer) As CProgramPageName
             Get
                 ' Indexes ProgramPageNameList by 0-based position. This is the object that list
                 ' rows refer to through their Tag.

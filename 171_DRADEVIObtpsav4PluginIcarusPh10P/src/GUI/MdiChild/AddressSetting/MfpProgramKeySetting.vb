@@ -12,7 +12,7 @@ Public Class MfpProgramKeySetting
 
     Dim myProgramKeyCopyCollection As CProgramKeyCollection
     Dim myMessageBox As Library.CMessageBox
-    Dim myFilter As Common.CFilter
+    Dim myFilter As CFilter
     Dim myItemUnit As String
     Dim mySpltUnit As String
     Dim myEmptyCount As Integer
@@ -58,7 +58,7 @@ Public Class MfpProgramKeySetting
         ' 各初期値設定
         myProgramKeyCopyCollection = New CProgramKeyCollection
         myMessageBox = New Library.CMessageBox(Me.m_ParameterInfo.MessageBoxTitle)
-        myFilter = New Common.CFilter(Me.clbSendModeFilter, Me.m_ParameterInfo)
+        myFilter = New CFilter(Me.clbSendModeFilter, Me.m_ParameterInfo)
         Library.CFormUtility.SetControlStyle(Me, Me.ToolTip1)
         Library.CFormUtility.SetResourceContext(Me, Me.EditContextMenu)
 

@@ -296,7 +296,7 @@ Public Class MfpServerSetting
     ' 
     ' 機能説明:
     '
-    Private Default Property [GetObject](ByVal intObjectIndex As Integer) As CAuthenticationServerInfo
+    Private Property [GetObject](ByVal intObjectIndex As Integer) As CAuthenticationServerInfo
         Get
           ' This reads and writes the live DeviceData list by zero-based position, the value
           ' stored in each row's Tag.

@@ -825,7 +825,7 @@ Public Class MfpTrackSetting
     ''' <remarks>CLogic.Itemを参照するので、リスト位置がもずれることに気をつける</remarks>
     ''' <history>
     ''' </history>
-    Default Private Overloads Property GetObject(ByVal intObjectIndex As Integer) As v4.DataObjectV65.Device.UserAuth.CTrackInfo
+    Private Overloads Property GetObject(ByVal intObjectIndex As Integer) As v4.DataObjectV65.Device.UserAuth.CTrackInfo
         Get
             ' This indexes the live, editable collection. The device original used as the baseline
             ' for edit flags is DeviceDataB02.

@@ -1161,7 +1161,7 @@ Namespace GUI.MdiChild.AuthSetting
         ''' <summary>
         ''' Default property: Me(i) reads and writes UserCollection at collection index i.
         ''' </summary>
-        Default Private Property GetObject(ByVal intObjectIndex As Integer) As CUserInfo
+        Private Property GetObject(ByVal intObjectIndex As Integer) As CUserInfo
 
             Get
 
