@@ -1,3 +1,4 @@
+' Plug-in 171 compiles this file too, with ICARUSPH10PLUGIN defined.
 Imports System.IO
 
 Namespace Library
@@ -13,7 +14,11 @@ Namespace Library
         ''' "Message_ExitSystem" is looked up as
         ''' "DRADEVIO_bt_psa_v4_Plugin_iOpPh20Plugin_Message_ExitSystem".
         ''' </summary>
+#If ICARUSPH10PLUGIN Then
+        Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin."
+#Else
         Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin."
+#End If
         Private Const DefaultPath As String = "C:\Temp\Log.txt"
 
 #End Region
