@@ -1,9 +1,11 @@
-' Shared by SdkLibV55 (074), SdkLibV63 (113) and SdkLibV422 (071): each compiles this file with its version's symbol.
+' Shared by SdkLibV55 (074), SdkLibV63 (113), SdkLibV62 and SdkLibV422 (071): each compiles this file with its version's symbol.
 Imports System.Windows.Forms
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 
 #If SDKLIBV63 Then
 Namespace SdkLibV63.Gui
+#ElseIf SDKLIBV62 Then
+Namespace SdkLibV62.Gui
 #ElseIf SDKLIBV422 Then
 Namespace SdkLibV422.Gui
 #Else

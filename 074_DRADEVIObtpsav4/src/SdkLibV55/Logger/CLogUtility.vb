@@ -1,6 +1,8 @@
-' Shared by SdkLibV55 (074), SdkLibV63 (113) and SdkLibV422 (071): each compiles this file with its version's symbol.
+' Shared by SdkLibV55 (074), SdkLibV63 (113), SdkLibV62 and SdkLibV422 (071): each compiles this file with its version's symbol.
 #If SDKLIBV63 Then
 Namespace SdkLibV63.Logger
+#ElseIf SDKLIBV62 Then
+Namespace SdkLibV62.Logger
 #ElseIf SDKLIBV422 Then
 Namespace SdkLibV422.Logger
 #Else

@@ -1,3 +1,4 @@
+' Shared by SdkLibV63 (113) and SdkLibV62: each compiles this file, SdkLibV62 with SDKLIBV62 defined.
 Option Explicit On
 Option Strict On
 
@@ -6,7 +7,11 @@ Imports System.Windows.Forms
 Imports System.Reflection
 Imports System.Text.RegularExpressions
 
+#If SDKLIBV62 Then
+Namespace SdkLibV62.Logger
+#Else
 Namespace SdkLibV63.Logger
+#End If
 	''' <summary>
 	''' Fills texts of forms, user controls and their children from the Resources resource set. Keys
 	''' are dotted names, made of a type full name followed by a control name. Every dot is replaced
@@ -20,7 +25,11 @@ Namespace SdkLibV63.Logger
 		Private Shared myDefault As Boolean
 		Private Shared myToolTipTargetControlNameList As New ArrayList()
 		Private Shared mySetTextControlNameList As New ArrayList()
+#If SDKLIBV62 Then
+		Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.SdkLibV62.Message."
+#Else
 		Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.SdkLibV63.Message."
+#End If
 		Private Const NOT_TARGET_SUFFIX As String = "_No"
 
 		' <summary>

@@ -1,5 +1,5 @@
-' SdkLibV55's own: SdkLibV63 (113) and SdkLibV422 (071), which compile this folder's other files, leave it out.
-#If Not SDKLIBV63 AndAlso Not SDKLIBV422 Then
+' SdkLibV55's own: SdkLibV63 (113), SdkLibV62 and SdkLibV422 (071), which compile this folder's other files, leave it out.
+#If Not SDKLIBV63 AndAlso Not SDKLIBV62 AndAlso Not SDKLIBV422 Then
 Namespace SdkLibV55.Gui.Utility
 
     ''' <summary>

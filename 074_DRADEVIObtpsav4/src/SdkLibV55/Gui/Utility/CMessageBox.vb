@@ -1,8 +1,10 @@
-' Shared by SdkLibV55 (074), SdkLibV63 (113) and SdkLibV422 (071): each compiles this file with its version's symbol.
+' Shared by SdkLibV55 (074), SdkLibV63 (113), SdkLibV62 and SdkLibV422 (071): each compiles this file with its version's symbol.
 Imports System.Windows.Forms
 
 #If SDKLIBV63 Then
 Namespace SdkLibV63.Gui.Utility
+#ElseIf SDKLIBV62 Then
+Namespace SdkLibV62.Gui.Utility
 #ElseIf SDKLIBV422 Then
 Namespace SdkLibV422.Gui.Utility
 #Else

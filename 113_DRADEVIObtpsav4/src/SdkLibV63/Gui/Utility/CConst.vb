@@ -1,4 +1,9 @@
+' Shared by SdkLibV63 (113) and SdkLibV62: each compiles this file, SdkLibV62 with SDKLIBV62 defined.
+#If SDKLIBV62 Then
+Namespace SdkLibV62.Gui.Utility
+#Else
 Namespace SdkLibV63.Gui.Utility
+#End If
 
     ''' <summary>
     ''' Constants that the bulk-copy task reads.

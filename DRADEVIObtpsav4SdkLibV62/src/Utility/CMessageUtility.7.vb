@@ -1,0 +1,529 @@
+Imports System.Xml
+
+Namespace Utility
+Partial Public Class CMessageUtility
+
+    '******************************************************************************************
+    '* 共通コーディングルール 2.1.10
+    Public Shared Function SetWeeklyTimer(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef WeeklyTimer As DataObjectV62.Device.AdminSetting.Permanent.CWeeklyTimer) As Boolean
+
+        ' Fills WeeklyTimer from the message. False comes back only for failures inside the Try,
+        ' and by then the fields and list entries read earlier are already written.
+        Dim xmlDocument As New XmlDocument
+        Dim xmlNamespaceManager As XmlNamespaceManager
+        Dim xmlNode As XmlNode
+        Dim xmlNodeList As XmlNodeList
+
+        ' LoadXml runs outside the Try in every reader in this class, so malformed XML raises
+        ' XmlException to the caller instead of a False result.
+        xmlDocument.LoadXml(xmlMessage)
+        xmlNamespaceManager = New XmlNamespaceManager(xmlDocument.NameTable)
+        ' None of the paths below carry a prefix, so under XPath 1.0 they match only elements in
+        ' no namespace, whatever MessageNamespace holds.
+        xmlNamespaceManager.AddNamespace("m", MessageNamespace)
+
+        ' These reads run before the Try, so a missing Enable, LunchTime or OverTime value throws
+        ' NullReferenceException to the caller instead of returning False.
+        WeeklyTimer.Enable = xmlDocument.SelectSingleNode("//WeeklyTimer/Enable/text()", xmlNamespaceManager).Value
+
+        ' OffPowerMode is optional; when it is absent, the value already on WeeklyTimer stays.
+        xmlNode = xmlDocument.SelectSingleNode("//WeeklyTimer/OffPowerMode")
+        If Not (xmlNode Is Nothing) Then
+            WeeklyTimer.OffPowerMode = xmlNode.InnerText
+        End If
+
+        WeeklyTimer.LunchTime.Enable = xmlDocument.SelectSingleNode("//WeeklyTimer/LunchTime/Enable/text()", xmlNamespaceManager).Value
+        WeeklyTimer.LunchTime.OffTime.Hour = xmlDocument.SelectSingleNode("//WeeklyTimer/LunchTime/OffTime/Hour/text()", xmlNamespaceManager).Value
+        WeeklyTimer.LunchTime.OffTime.Minute = xmlDocument.SelectSingleNode("//WeeklyTimer/LunchTime/OffTime/Minute/text()", xmlNamespaceManager).Value
+        WeeklyTimer.LunchTime.OnTime.Hour = xmlDocument.SelectSingleNode("//WeeklyTimer/LunchTime/OnTime/Hour/text()", xmlNamespaceManager).Value
+        WeeklyTimer.LunchTime.OnTime.Minute = xmlDocument.SelectSingleNode("//WeeklyTimer/LunchTime/OnTime/Minute/text()", xmlNamespaceManager).Value
+
+        WeeklyTimer.OverTime.Enable = xmlDocument.SelectSingleNode("//WeeklyTimer/OverTime/Enable/text()", xmlNamespaceManager).Value
+        ' Password is optional in the same way; when it is absent, the earlier value is kept.
+        xmlNode = xmlDocument.SelectSingleNode("//WeeklyTimer/OverTime/Password")
+        If Not (xmlNode Is Nothing) Then
+            WeeklyTimer.OverTime.Password = xmlNode.InnerText
+        End If
+
+        Try
+            Dim tmpWeeklyTimerSetting As DataObjectV62.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
+            xmlNodeList = xmlDocument.SelectNodes("//WeeklyTimer/WeeklyTimerSettingList/WeeklyTimerSetting")
+            ' The list is replaced on every call, so settings from an earlier message never carry
+            ' over. A message with no WeeklyTimerSetting elements leaves it empty rather than
+            ' Nothing.
+            WeeklyTimer.WeeklyTimerSettingList = Nothing
+            WeeklyTimer.WeeklyTimerSettingList = New DataObjectV62.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection
+
+            Dim t As Integer = 0
+            For Each wxn As XmlNode In xmlNodeList
+
+                xmlNode = wxn
+                tmpWeeklyTimerSetting = New DataObjectV62.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
+                ' The leading // makes each query search the whole document rather than only wxn,
+                ' so Item(t) takes the t-th match in document order. This pairs a setting with its
+                ' own values only while every WeeklyTimerSetting holds each child exactly once.
+                ' With fewer matches than settings, Item(t) returns Nothing and .Value throws. The
+                ' Catch then returns False, and the entries already added stay in the list.
+                tmpWeeklyTimerSetting.Enable = wxn.SelectNodes("//WeeklyTimerSetting/Enable/text()").Item(t).Value
+                tmpWeeklyTimerSetting.Week = wxn.SelectNodes("//WeeklyTimerSetting/Week/text()").Item(t).Value
+                tmpWeeklyTimerSetting.OnTime.Hour = wxn.SelectNodes("//WeeklyTimerSetting/OnTime/Hour/text()").Item(t).Value
+                tmpWeeklyTimerSetting.OnTime.Minute = wxn.SelectNodes("//WeeklyTimerSetting/OnTime/Minute/text()").Item(t).Value
+                tmpWeeklyTimerSetting.OffTime.Hour = wxn.SelectNodes("//WeeklyTimerSetting/OffTime/Hour/text()").Item(t).Value
+                tmpWeeklyTimerSetting.OffTime.Minute = wxn.SelectNodes("//WeeklyTimerSetting/OffTime/Minute/text()").Item(t).Value
+                WeeklyTimer.WeeklyTimerSettingList.Add(tmpWeeklyTimerSetting.Copy)
+                t += 1
+            Next
+
+            ' BTOブランドはLearningSettingがオプション要素
+            Dim LearningSetting As XmlNode = xmlDocument.SelectSingleNode("//WeeklyTimer/LearningSetting/Enable/text()", xmlNamespaceManager)
+
+            ' Without a LearningSetting Enable value, IsEnable is cleared and Enable keeps
+            ' whatever it held before.
+            If LearningSetting Is Nothing Then
+                WeeklyTimer.LearningSetting.IsEnable = False
+            Else
+                WeeklyTimer.LearningSetting.Enable = LearningSetting.Value
+            End If
+
+            LearningSetting = xmlDocument.SelectSingleNode("//WeeklyTimer/LearningSetting/AutoAdjustmentLevel/text()", xmlNamespaceManager)
+
+            If LearningSetting Is Nothing Then
+                ' An absent level is stored as "1", not left at its prior value.
+                WeeklyTimer.LearningSetting.AutoAdjustmentLevel = "1"
+            Else
+                WeeklyTimer.LearningSetting.AutoAdjustmentLevel = LearningSetting.Value
+            End If
+
+            'LearningTimerListが複数設定できそうだけど、設定は一つのみ。
+            xmlNodeList = xmlDocument.SelectNodes("//LearningSetting/LearningTimerList/LearningTimer")
+            ' The timer list is replaced here as well, so a message with no LearningTimer elements
+            ' ends with an empty list.
+            WeeklyTimer.LearningSetting.LearningTimerList = Nothing
+            WeeklyTimer.LearningSetting.LearningTimerList = New DataObjectV62.Device.AdminSetting.Permanent.Parameter.CLearningTimerListCollection
+
+            Dim tmpLearningTimer As DataObjectV62.Device.AdminSetting.Permanent.Parameter.CLearningTimer = Nothing
+            Dim n As Integer = 0
+
+            'LearningSetting内のLearningTimerListを作成
+            For Each xn As XmlNode In xmlNodeList
+
+                xmlNode = xn
+
+                tmpLearningTimer = New DataObjectV62.Device.AdminSetting.Permanent.Parameter.CLearningTimer
+
+                'ちょっとキモいが、全要素OPTIONなので。
+                LearningSetting = xmlDocument.SelectNodes("//LearningTimer/Week/text()", xmlNamespaceManager).Item(n)
+
+                If LearningSetting Is Nothing Then
+                    ' Each missing part falls back on its own, so a timer with no child data at
+                    ' all becomes Sun with 0:00 on and 0:00 off.
+                    tmpLearningTimer.Week = "Sun"
+                Else
+                    tmpLearningTimer.Week = LearningSetting.Value
+                End If
+
+                LearningSetting = xmlDocument.SelectNodes("//LearningTimer/OnTime/Hour/text()", xmlNamespaceManager).Item(n)
+
+                If LearningSetting Is Nothing Then
+                    tmpLearningTimer.OnTime.Hour = "0"
+                Else
+                    tmpLearningTimer.OnTime.Hour = LearningSetting.Value
+                End If
+
+
+                LearningSetting = xmlDocument.SelectNodes("//LearningTimer/OnTime/Minute/text()", xmlNamespaceManager).Item(n)
+
+                If LearningSetting Is Nothing Then
+                    tmpLearningTimer.OnTime.Minute = "0"
+                Else
+                    tmpLearningTimer.OnTime.Minute = LearningSetting.Value
+                End If
+
+                LearningSetting = xmlDocument.SelectNodes("//LearningTimer/OffTime/Hour/text()", xmlNamespaceManager).Item(n)
+
+                If LearningSetting Is Nothing Then
+                    tmpLearningTimer.OffTime.Hour = "0"
+                Else
+                    tmpLearningTimer.OffTime.Hour = LearningSetting.Value
+                End If
+
+                LearningSetting = xmlDocument.SelectNodes("//LearningTimer/OffTime/Minute/text()", xmlNamespaceManager).Item(n)
+
+                If LearningSetting Is Nothing Then
+                    tmpLearningTimer.OffTime.Minute = "0"
+                Else
+                    tmpLearningTimer.OffTime.Minute = LearningSetting.Value
+                End If
+
+                WeeklyTimer.LearningSetting.LearningTimerList.Add(tmpLearningTimer.Copy)
+                n += 1
+            Next
+
+            Return True
+
+        Catch ex As Exception
+            xmlNode = Nothing
+            Return False
+        End Try
+
+    End Function
+
+    '******************************************************************************************
+    '* 共通コーディングルール 2.1.11
+    Public Shared Function SetWorkingDaySetting(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef WorkingDaySetting As DataObjectV62.Device.AdminSetting.Permanent.CWorkingDaySetting) As Boolean
+
+        ' Adds one CWorkingDay per WorkingDay element, each stamped with the single Year and Month
+        ' given once for the whole message.
+        Dim xmlDocument As New XmlDocument
+        Dim xmlNamespaceManager As XmlNamespaceManager
+        Dim xmlNode As XmlNode
+        Dim xmlNodeList As XmlNodeList
+
+        Dim WorkingDay As DataObjectV62.Device.AdminSetting.Permanent.Parameter.CWorkingDay
+        Dim strYear As String = ""
+        Dim strMonth As String = ""
+
+        xmlDocument.LoadXml(xmlMessage)
+        xmlNamespaceManager = New XmlNamespaceManager(xmlDocument.NameTable)
+        xmlNamespaceManager.AddNamespace("m", MessageNamespace)
+        xmlNode = xmlDocument.SelectSingleNode("//Year")
+        ' Year and Month are read before the Try, so if either is missing, NullReferenceException
+        ' reaches the caller.
+        strYear = xmlDocument.SelectSingleNode("//Year/text()").Value
+        xmlNode = xmlDocument.SelectSingleNode("//Month")
+        strMonth = xmlDocument.SelectSingleNode("//Month/text()").Value
+        Try
+            Dim t As Integer = 0
+            xmlNodeList = xmlDocument.SelectNodes("//WorkingDaySettingList/WorkingDay")
+            For Each wxn As XmlNode In xmlNodeList
+                WorkingDay = New DataObjectV62.Device.AdminSetting.Permanent.Parameter.CWorkingDay
+                WorkingDay.Year = strYear
+                WorkingDay.Month = strMonth
+                ' The same document-wide index rule as in SetWeeklyTimer applies: Item(t) is the
+                ' t-th match in the whole document, so each WorkingDay must carry Enable and Day
+                ' exactly once.
+                WorkingDay.Enable = wxn.SelectNodes("//WorkingDay/Enable/text()").Item(t).Value
+                WorkingDay.Day = wxn.SelectNodes("//WorkingDay/Day/text()").Item(t).Value
+                ' The list is not cleared in this method, so reading two messages into the same
+                ' object appends both sets of days.
+                WorkingDaySetting.WorkingDaySettingList.Add(WorkingDay.Copy)
+                t += 1
+            Next
+            Return True
+        Catch ex As Exception
+            xmlNode = Nothing
+            Return False
+        End Try
+
+    End Function
+
+    '******************************************************************************************
+    '* 共通コーディングルール 2.5.4
+    Public Shared Function SetDevicePartsStatus_FeedTray(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef FeedTrayStatusList As DataObjectV62.Device.AdminInfo.PartStatus.CFeedTrayStatusList) As Boolean
+
+        ' Replaces the caller's FeedTrayStatusList with a new list holding one entry per matched
+        ' element. No matches gives an empty list, not Nothing.
+        Dim xmlDocument As New XmlDocument
+        Dim xmlNamespaceManager As XmlNamespaceManager
+        Dim xmlNode As XmlNode
+        Dim xmlNodeList As XmlNodeList
+
+        Dim FeedTrayStatus As DataObjectV62.Device.AdminInfo.PartStatus.CFeedTrayStatus
+
+        xmlDocument.LoadXml(xmlMessage)
+        xmlNamespaceManager = New XmlNamespaceManager(xmlDocument.NameTable)
+        xmlNamespaceManager.AddNamespace("m", MessageNamespace)
+
+        Try
+            Dim t As Integer = 0
+            xmlNodeList = xmlDocument.SelectNodes("//OutputTrayStatusList/FeedTrayStatus")
+            FeedTrayStatusList = Nothing
+            FeedTrayStatusList = New DataObjectV62.Device.AdminInfo.PartStatus.CFeedTrayStatusList
+            For Each xn As XmlNode In xmlNodeList
+                FeedTrayStatus = New DataObjectV62.Device.AdminInfo.PartStatus.CFeedTrayStatus
+                ' Item(t) is the t-th match in the whole document, not within xn, so each
+                ' FeedTrayStatus must carry every child exactly once for the fields to line up.
+                FeedTrayStatus.Name = isNullStr(xn.SelectNodes("//FeedTrayStatus/Name/text()", xmlNamespaceManager).Item(t))
+                FeedTrayStatus.PaperStatus = isNullStr(xn.SelectNodes("//FeedTrayStatus/PaperStatus/text()", xmlNamespaceManager).Item(t))
+                FeedTrayStatus.PaperType = isNullStr(xn.SelectNodes("//FeedTrayStatus/PaperType/text()", xmlNamespaceManager).Item(t))
+                FeedTrayStatus.Remain = isNullStr(xn.SelectNodes("//FeedTrayStatus/Remain/text()", xmlNamespaceManager).Item(t))
+                FeedTrayStatus.TemporaryRescue = isNullStr(xn.SelectNodes("//FeedTrayStatus/TemporaryRescue/text()", xmlNamespaceManager).Item(t))
+                FeedTrayStatus.Type = isNullStr(xn.SelectNodes("//FeedTrayStatus/Type/text()", xmlNamespaceManager).Item(t))
+                FeedTrayStatus.PaperSize.SizeCode = isNullStr(xn.SelectNodes("//FeedTrayStatus/PaperSize/SizeCode/text()", xmlNamespaceManager).Item(t))
+                FeedTrayStatus.PaperSize.FeedDirection = isNullStr(xn.SelectNodes("//FeedTrayStatus/PaperSize/FeedDirection/text()", xmlNamespaceManager).Item(t))
+                FeedTrayStatusList.Add(FeedTrayStatus.Copy)
+                t += 1
+            Next
+            Return True
+        Catch ex As Exception
+            xmlNode = Nothing
+            Return False
+        End Try
+
+    End Function
+
+    '******************************************************************************************
+    '* 共通コーディングルール 2.5.4
+    Public Shared Function SetDevicePartsStatus_OutputTray(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef OutputTrayStatusList As DataObjectV62.Device.AdminInfo.PartStatus.COutputTrayStatusList) As Boolean
+
+        ' Replaces the caller's OutputTrayStatusList with a new list, one entry per matched
+        ' element. No matches gives an empty list.
+        Dim xmlDocument As New XmlDocument
+        Dim xmlNamespaceManager As XmlNamespaceManager
+        Dim xmlNode As XmlNode
+        Dim xmlNodeList As XmlNodeList
+
+        Dim OutputTrayStatus As DataObjectV62.Device.AdminInfo.PartStatus.COutputTray
+        Dim strYear As String = ""
+        Dim strMonth As String = ""
+
+        xmlDocument.LoadXml(xmlMessage)
+        xmlNamespaceManager = New XmlNamespaceManager(xmlDocument.NameTable)
+        xmlNamespaceManager.AddNamespace("m", MessageNamespace)
+        Try
+            Dim t As Integer = 0
+            xmlNodeList = xmlDocument.SelectNodes("//Toner/TonerStatusList/OutputTrayStatus")
+            OutputTrayStatusList = Nothing
+            OutputTrayStatusList = New DataObjectV62.Device.AdminInfo.PartStatus.COutputTrayStatusList
+            For Each xn As XmlNode In xmlNodeList
+                OutputTrayStatus = New DataObjectV62.Device.AdminInfo.PartStatus.COutputTray
+                OutputTrayStatus.Status = isNullStr(xn.SelectNodes("//OutputTrayStatus/Status/text()", xmlNamespaceManager).Item(t))
+                OutputTrayStatus.Type = isNullStr(xn.SelectNodes("//OutputTrayStatus/Type/text()", xmlNamespaceManager).Item(t))
+                OutputTrayStatusList.Add(OutputTrayStatus.Copy)
+                t += 1
+            Next
+            Return True
+        Catch ex As Exception
+            xmlNode = Nothing
+            Return False
+        End Try
+
+    End Function
+    '******************************************************************************************
+    '* 共通コーディングルール 2.5.5
+    Public Shared Function SetDevicePartsStatus_Toner(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef TonerStatusList As DataObjectV62.Device.AdminInfo.PartStatus.CTonerStatusList) As Boolean
+
+        ' Replaces TonerStatusList with a new list, one entry per TonerStatus element. The
+        ' document-wide Item(t) rule applies to every field.
+        Dim xmlDocument As New XmlDocument
+        Dim xmlNamespaceManager As XmlNamespaceManager
+        Dim xmlNode As XmlNode
+        Dim xmlNodeList As XmlNodeList
+
+        Dim TonerStatus As DataObjectV62.Device.AdminInfo.PartStatus.CTonerStatus
+
+        xmlDocument.LoadXml(xmlMessage)
+        xmlNamespaceManager = New XmlNamespaceManager(xmlDocument.NameTable)
+        xmlNamespaceManager.AddNamespace("m", MessageNamespace)
+        TonerStatusList = Nothing
+
+        Try
+            Dim t As Integer = 0
+            xmlNodeList = xmlDocument.SelectNodes("//Toner/TonerStatusList/TonerStatus")
+            TonerStatusList = Nothing
+            TonerStatusList = New DataObjectV62.Device.AdminInfo.PartStatus.CTonerStatusList
+            For Each xn As XmlNode In xmlNodeList
+                TonerStatus = New DataObjectV62.Device.AdminInfo.PartStatus.CTonerStatus
+                TonerStatus.Color = isNullStr(xn.SelectNodes("//TonerStatus/Color/text()", xmlNamespaceManager).Item(t))
+                TonerStatus.Exist = isNullStr(xn.SelectNodes("//TonerStatus/Exist/text()", xmlNamespaceManager).Item(t))
+                TonerStatus.LevelPer = isNullStr(xn.SelectNodes("//TonerStatus/LevelPer/text()", xmlNamespaceManager).Item(t))
+                TonerStatus.Status = isNullStr(xn.SelectNodes("//TonerStatus/Status/text()", xmlNamespaceManager).Item(t))
+                TonerStatus.TemporaryRescue = isNullStr(xn.SelectNodes("//TonerStatus/TemporaryRescue/text()", xmlNamespaceManager).Item(t))
+                TonerStatusList.Add(TonerStatus.Copy)
+                t += 1
+            Next
+            Return True
+        Catch ex As Exception
+            xmlNode = Nothing
+            Return False
+        End Try
+
+    End Function
+
+    '******************************************************************************************
+    '* 共通コーディングルール 2.5.6
+    Public Shared Function SetDevicePartsStatus_Adf(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef AdfStatus As DataObjectV62.Device.AdminInfo.PartStatus.CAdfStatus) As Boolean
+
+        Dim xmlDocument As New XmlDocument
+        Dim xmlNamespaceManager As XmlNamespaceManager
+        Dim xmlNode As XmlNode
+
+        xmlDocument.LoadXml(xmlMessage)
+        xmlNamespaceManager = New XmlNamespaceManager(xmlDocument.NameTable)
+        xmlNamespaceManager.AddNamespace("m", MessageNamespace)
+
+        Try
+            ' Type is required, and a missing Type returns False before any other field is
+            ' touched.
+            AdfStatus.Type = xmlDocument.SelectSingleNode("//Adf/Type/text()", xmlNamespaceManager).Value
+            xmlNode = xmlDocument.SelectSingleNode("//Adf/Open")
+            If Not (xmlNode Is Nothing) Then
+                AdfStatus.Open = xmlNode.Value
+            End If
+            xmlNode = xmlDocument.SelectSingleNode("//Adf/PaperExist")
+            If Not (xmlNode Is Nothing) Then
+                AdfStatus.PaperExist = xmlNode.Value
+            End If
+            xmlNode = xmlDocument.SelectSingleNode("//Adf/TemporaryRescue")
+            If Not (xmlNode Is Nothing) Then
+                AdfStatus.TemporaryRescue = xmlNode.Value
+            End If
+            Return True
+        Catch ex As Exception
+            xmlNode = Nothing
+            Return False
+        End Try
+
+    End Function
+
+    '******************************************************************************************
+    '* 共通コーディングルール 2.5.7
+    Public Shared Function SetDevicePartsStatus_Platen(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef Platen As DataObjectV62.Device.AdminInfo.PartStatus.CPlaten) As Boolean
+
+        ' Open and PaperExist are required. If PaperExist is missing, False is returned with Open
+        ' already written.
+        Dim xmlDocument As New XmlDocument
+        Dim xmlNamespaceManager As XmlNamespaceManager
+        Dim xmlNode As XmlNode
+
+        xmlDocument.LoadXml(xmlMessage)
+        xmlNamespaceManager = New XmlNamespaceManager(xmlDocument.NameTable)
+        xmlNamespaceManager.AddNamespace("m", MessageNamespace)
+        xmlNode = xmlDocument.SelectSingleNode("//Platen")
+        Try
+            Platen.Open = xmlDocument.SelectSingleNode("//Platen/Open/text()", xmlNamespaceManager).Value
+            Platen.PaperExist = xmlDocument.SelectSingleNode("//Platen/PaperExist/text()", xmlNamespaceManager).Value
+            Dim TemporaryRescue As XmlNode = xmlDocument.SelectSingleNode("//Platen/TemporaryRescue/text()", xmlNamespaceManager)
+            If Not (TemporaryRescue Is Nothing) Then
+                Platen.TemporaryRescue = TemporaryRescue.Value
+            Else
+                ' An absent TemporaryRescue is stored as "Off" rather than keeping the earlier
+                ' value.
+                Platen.TemporaryRescue = "Off"
+            End If
+            Return True
+        Catch ex As Exception
+            xmlNode = Nothing
+            Return False
+        End Try
+
+    End Function
+
+    '******************************************************************************************
+    '* 共通コーディングルール 2.5.9
+    Public Shared Function SetDevicePartsStatus_KeyDevice(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef KeyDevice As DataObjectV62.Device.AdminInfo.PartStatus.CKeyDevice) As Boolean
+
+        Dim xmlDocument As New XmlDocument
+        Dim xmlNamespaceManager As XmlNamespaceManager
+        Dim xmlNode As XmlNode
+
+        xmlDocument.LoadXml(xmlMessage)
+        xmlNamespaceManager = New XmlNamespaceManager(xmlDocument.NameTable)
+        xmlNamespaceManager.AddNamespace("m", MessageNamespace)
+
+        xmlNode = xmlDocument.SelectSingleNode("//KeyDevice")
+        Try
+            KeyDevice.Installed = xmlDocument.SelectSingleNode("//KeyDevice/Installed/text()", xmlNamespaceManager).Value
+            ' The value is compared upper-cased, so "true", "True" and "TRUE" all count. Any other
+            ' value leaves Status and Type as they were.
+            If KeyDevice.Installed.ToUpper = "TRUE" Then
+                ' Once installed is reported, Status and Type are required, and a missing one
+                ' returns False.
+                KeyDevice.Status = xmlDocument.SelectSingleNode("//KeyDevice/Status/text()", xmlNamespaceManager).Value
+                KeyDevice.Type = xmlDocument.SelectSingleNode("//KeyDevice/Type/text()", xmlNamespaceManager).Value
+            End If
+            Return True
+        Catch ex As Exception
+            xmlNode = Nothing
+            Return False
+        End Try
+
+    End Function
+
+    '******************************************************************************************
+    '* 共通コーディングルール 2.5.10
+    Public Shared Function SetDevicePartsStatus_Hdd(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef Hdd As DataObjectV62.Device.AdminInfo.PartStatus.CHdd) As Boolean
+
+        Dim xmlDocument As New XmlDocument
+        Dim xmlNamespaceManager As XmlNamespaceManager
+        Dim xmlNode As XmlNode
+
+        xmlDocument.LoadXml(xmlMessage)
+        xmlNamespaceManager = New XmlNamespaceManager(xmlDocument.NameTable)
+        xmlNamespaceManager.AddNamespace("m", MessageNamespace)
+
+        xmlNode = xmlDocument.SelectSingleNode("//Hdd")
+        Try
+            ' Exist is required; a missing Exist returns False before the optional parts are
+            ' looked at.
+            Hdd.Exist = xmlDocument.SelectSingleNode("//Hdd/Exist/text()", xmlNamespaceManager).Value
+            xmlNode = xmlDocument.SelectSingleNode("//Hdd/Status")
+            If Not (xmlNode Is Nothing) Then
+                Hdd.Status = xmlNode.Value
+            End If
+            xmlNode = xmlDocument.SelectSingleNode("//Hdd/TemporaryRescue")
+            If Not (xmlNode Is Nothing) Then
+                Hdd.TemporaryRescue = xmlNode.Value
+            End If
+            Return True
+        Catch ex As Exception
+            xmlNode = Nothing
+            Return False
+        End Try
+
+    End Function
+
+    '******************************************************************************************
+    '* 共通コーディングルール 2.5.11
+    Public Shared Function SetDevicePartsStatus_Rds(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef Rds As DataObjectV62.Device.AdminInfo.PartStatus.CRds) As Boolean
+
+        Dim xmlDocument As New XmlDocument
+        Dim xmlNamespaceManager As XmlNamespaceManager
+        Dim xmlNode As XmlNode
+
+        xmlDocument.LoadXml(xmlMessage)
+        xmlNamespaceManager = New XmlNamespaceManager(xmlDocument.NameTable)
+        xmlNamespaceManager.AddNamespace("m", MessageNamespace)
+
+        xmlNode = xmlDocument.SelectSingleNode("//Rds")
+        Try
+            ' Modem and Controller are both required. Modem is already written when a missing
+            ' Controller makes the method return False.
+            Rds.Modem = xmlDocument.SelectSingleNode("//Rds/Modem/text()", xmlNamespaceManager).Value
+            Rds.Controller = xmlDocument.SelectSingleNode("//Rds/Controller/text()", xmlNamespaceManager).Value
+            Return True
+        Catch ex As Exception
+            xmlNode = Nothing
+            Return False
+        End Try
+
+    End Function
+
+    '******************************************************************************************
+    '* 共通コーディングルール 2.3.11
+    Public Shared Function SetBoxConfiguration(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef BoxConfigurationInfo As DataObjectV62.Device.Box.CBoxConfigurationInfo) As Boolean
+        ' All six box counts are required. The first missing one returns False, and the counts
+        ' before it are already updated.
+        Dim xmlDocument As New XmlDocument
+        Dim xmlNamespaceManager As XmlNamespaceManager
+
+        xmlDocument.LoadXml(xmlMessage)
+        xmlNamespaceManager = New XmlNamespaceManager(xmlDocument.NameTable)
+        xmlNamespaceManager.AddNamespace("m", MessageNamespace)
+        Try
+            With BoxConfigurationInfo.BoxConfiguration
+                .BulletinBoard.MaxNumberOfBox = xmlDocument.SelectSingleNode("//BoxConfiguration/BulletinBoardBoxConfiguration/MaxNumberOfBox/text()", xmlNamespaceManager).Value
+                .BulletinBoard.NumberOfBox = xmlDocument.SelectSingleNode("//BoxConfiguration/BulletinBoardBoxConfiguration/NumberOfBox/text()", xmlNamespaceManager).Value
+                .Relay.MaxNumberOfBox = xmlDocument.SelectSingleNode("//BoxConfiguration/RelayBoxConfiguration/MaxNumberOfBox/text()", xmlNamespaceManager).Value
+                .Relay.NumberOfBox = xmlDocument.SelectSingleNode("//BoxConfiguration/RelayBoxConfiguration/NumberOfBox/text()", xmlNamespaceManager).Value
+                .User.MaxNumberOfBox = xmlDocument.SelectSingleNode("//BoxConfiguration/UserBoxConfiguration/MaxNumberOfBox/text()", xmlNamespaceManager).Value
+                .User.NumberOfBox = xmlDocument.SelectSingleNode("//BoxConfiguration/UserBoxConfiguration/NumberOfBox/text()", xmlNamespaceManager).Value
+            End With
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+End Class
+End Namespace
