@@ -53,7 +53,7 @@ Namespace SdkLibV62.ComSequence
         End Enum
 
         ''' <summary>
-        ''' Each status code has a fixed value, from NO_ERROR = 0 to UNKNOWN = 72. Give a new code
+        ''' Each status code has a fixed value, from NO_ERROR = 0 to OpenApiServerAuthenticationError = 77. Give a new code
         ''' an unused number instead of renumbering existing ones.
         ''' </summary>
         Public Enum ESDKLIBERROR As Integer
@@ -130,6 +130,12 @@ Namespace SdkLibV62.ComSequence
             NOT_SUPPORT_DEVICE = 70
             GET_UBIQUITOUSPRINTSETTING = 71
             UNKNOWN = 72
+            ' The OpenAPI server's failures that plug-in 170's auth restore wizard tells apart (no log button for them).
+            OpenApiServerCommunicationError = 73
+            OpenApiServerSslError = 74
+            OpenApiServerSslInvalidDate = 75
+            OpenApiServerSslCertificateError = 76
+            OpenApiServerAuthenticationError = 77
         End Enum
 
         Public Enum EUserBoxDeleteOption As Integer
