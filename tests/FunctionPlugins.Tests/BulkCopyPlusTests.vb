@@ -47,7 +47,7 @@ Public Class BulkCopyPlusTests
     Private Function DeviceList(ByVal sourceLastAccess As Date) As CDeviceManagementInfoCollection
         Dim list As New CDeviceManagementInfoCollection
         For Each device As OpenApiDevice.DeviceServer In {m_Source, m_Destination}
-            Dim info As New CDeviceManagementInfo With {.HostAddress = "127.0.0.1:" & device.Port, .RegisterName = "stand-in " & list.Count, .TypeOfNetwork = "-"}
+            Dim info As New CDeviceManagementInfo With {.HostAddress = "127.0.0.1:" & device.Port, .RegisterName = "stand-in " & list.Count}
             info.AdminInfo.Password = ADMIN_PASSWORD
             info.AdminInfo.SavePassword = True
             For Each func As CEnumDefine.EFunction In [Enum].GetValues(GetType(CEnumDefine.EFunction)).Cast(Of CEnumDefine.EFunction).Distinct()

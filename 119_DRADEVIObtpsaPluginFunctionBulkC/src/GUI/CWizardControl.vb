@@ -29,6 +29,8 @@ Namespace GUI
                 info.IsSelected2 = False
                 info.ResultStatus = CDeviceManagementInfo.EResultStatus.None
                 info.FaultStatus = CDeviceManagementInfo.EFaultStatus.None
+                ' The pages tell a device's network by this: "-" without VLAN, else its main line (NW1).
+                info.TypeOfNetwork = If(v3.Library.Sdk2Com.CAbstractMfpAccess.IsVLANSupportedDevice(info.SysObjectId), "NW1", "-")
             Next
         End Sub
 
