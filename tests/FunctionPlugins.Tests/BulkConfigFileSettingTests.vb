@@ -12,7 +12,7 @@ Imports DRADEVIO.OpenAPISDK.BaseLayer
 Public Class BulkConfigFileSettingTests
     Implements IDisposable
 
-    Private Const ADMIN_PASSWORD As String = "12345678"
+    Friend Const ADMIN_PASSWORD As String = "12345678"
     Private ReadOnly m_Devices As New List(Of OpenApiDevice.DeviceServer)
     Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "FunctionPluginsTests" & Guid.NewGuid().ToString("N"))
 

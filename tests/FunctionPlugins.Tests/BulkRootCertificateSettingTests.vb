@@ -28,9 +28,12 @@ Public Class BulkRootCertificateSettingTests
     <Fact>
     Public Sub AnAddedRootCertificateIsOnTheDeviceAtTheNextRead()
         Dim devices = BulkConfigFileSettingTests.DeviceList({m_Device})
+        ' the host hands no administrator password: the wizard asks it
+        devices(0).AdminInfo.Password = ""
+        devices(0).AdminInfo.SavePassword = False
         devices(0).LoadConfigList.Add(New DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CLoadConfig(DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine.EFunction.RootCertificateExport))
         Dim wizard As New CWizardControl(devices, Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption)
-        Using driver As New WizardDriver With {.FilePath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "test-root.cer")}
+        Using driver As New WizardDriver With {.FilePath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "test-root.cer"), .AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD}
             Assert.True(wizard.Execute(), String.Join(",", driver.Pages) & String.Join(",", driver.Messages))
         End Using
 

@@ -4,7 +4,8 @@ Imports DRADEVIO.bt.psa.PluginFunction.BulkRootCertificateSetting.Library
 Namespace GUI
     ''' <summary>
     ''' First page: the devices whose certificates may be read (CGuiUtility.IsSourceTargetDevice);
-    ''' Select marks the highlighted ones (IsSelected1), which the next page reads.
+    ''' Select asks each highlighted one's administrator password and marks it (IsSelected1), which
+    ''' the next page reads.
     ''' </summary>
     Public Class SelectSourceDevicePanel
         Inherits UserControl
@@ -48,7 +49,19 @@ Namespace GUI
 
         Private Sub btnSelect_Acs_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSelect_Acs.Click
             For Each item As ListViewItem In lstDevice.SelectedItems
-                CType(item.Tag, CDeviceManagementInfo).IsSelected1 = True
+                Dim info As CDeviceManagementInfo = CType(item.Tag, CDeviceManagementInfo)
+                If Not info.IsSelected1 AndAlso Not info.AdminInfo.SavePassword Then
+                    ' the device's administrator password, asked as 003's and 119's source pages ask it
+                    Using dialog As New CommonForm.FAdminPassword With {.TargetDeviceManagementInfo = info}
+                        If dialog.ShowDialog(Me) = DialogResult.Cancel Then Exit For
+                        Dim entered As CDeviceManagementInfo = dialog.TargetDeviceManagementInfo
+                        info.AdminInfo.Password = entered.AdminInfo.Password
+                        info.AdminInfo.SavePassword = entered.AdminInfo.SavePassword
+                        info.OpenApiInfo.OpenApiUserName = entered.OpenApiInfo.OpenApiUserName
+                        info.OpenApiInfo.OpenApiPassword = entered.OpenApiInfo.OpenApiPassword
+                    End Using
+                End If
+                info.IsSelected1 = True
                 item.Text = CResourceUtility.GetResourceMessage("ConstLABEL_SELECT_ON")
             Next
             RaiseEvent OnButtonEnableChanged()
