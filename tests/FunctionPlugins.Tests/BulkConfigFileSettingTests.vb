@@ -99,4 +99,13 @@ Public Class BulkConfigFileSettingTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub CancelAsksOnceAndEndsTheWizard()
+        Dim wizard As New CWizardControl(DeviceList(m_Devices), Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption)
+        Using driver As New WizardDriver With {.CancelOn = "SelectConfigFilePanel"}
+            Assert.False(wizard.Execute())
+            Assert.Equal(1, driver.Messages.Count)
+        End Using
+    End Sub
+
 End Class

@@ -43,4 +43,13 @@ Public Class BulkRootCertificateSettingTests
         Assert.Contains("Test Root", certs.Select(Function(c) c.ExternalCertificateDetails.Subject.CommonName))
     End Sub
 
+    <Fact>
+    Public Sub CancelAsksOnceAndEndsTheWizard()
+        Dim wizard As New CWizardControl(BulkConfigFileSettingTests.DeviceList({m_Device}), Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption)
+        Using driver As New WizardDriver With {.CancelOn = "SelectSourceDevicePanel"}
+            Assert.False(wizard.Execute())
+            Assert.Equal(1, driver.Messages.Count)
+        End Using
+    End Sub
+
 End Class

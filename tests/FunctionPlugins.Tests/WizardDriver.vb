@@ -25,6 +25,8 @@ Friend Class WizardDriver
     Public ReadOnly Results As New List(Of String)
     ''' <summary>The filters of the file dialogs the wizard opened.</summary>
     Public ReadOnly Filters As New List(Of String)
+    ''' <summary>The wizard page on which Cancel is clicked instead of going on.</summary>
+    Public CancelOn As String = ""
 
     Public Sub New()
         AddHandler m_Timer.Tick, AddressOf Answer
@@ -91,6 +93,10 @@ Friend Class WizardDriver
                 Dim page As Control = Find(dialog, "pnlClient_No").Controls(0)
                 If m_Done.Add(page) Then
                     Pages.Add(page.GetType().Name)
+                    If page.GetType().Name = CancelOn Then
+                        Click(dialog, Find(dialog, "btnCancel"))
+                        Return
+                    End If
                     ' The first page that has a file to pick opens its file dialog; a page that
                     ' lists devices gets them all marked.
                     Dim pick As Control = Find(page, "btnSelect_Acs")

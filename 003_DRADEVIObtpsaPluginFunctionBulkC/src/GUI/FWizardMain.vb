@@ -356,6 +356,7 @@ Public Class FWizardMain
         If m_CloseAllow = False Then
             If btnCancel.Enabled = True Then
                 btnCancel.PerformClick()
+                e.Cancel = Not m_CloseAllow
             ElseIf btnNext_Acs.Enabled = True Then
                 btnNext_Acs.PerformClick()
             Else

@@ -247,8 +247,6 @@ Public Class FWizardMain
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         If m_CurrentPanel IsNot Nothing Then
             Dim cancelOK As Boolean = m_CurrentPanel.DoCancel()
-            ' btnCancel carries DialogResult.Cancel from the designer. Resetting it to None keeps
-            ' the form open when the panel vetoes.
             If cancelOK = False Then
                 Me.DialogResult = Windows.Forms.DialogResult.None
                 Return
@@ -322,6 +320,7 @@ Public Class FWizardMain
         If Not m_CloseAllow Then
             If btnCancel.Enabled Then
                 btnCancel.PerformClick()
+                e.Cancel = Not m_CloseAllow
             ElseIf btnNext_Acs.Enabled Then
                 btnNext_Acs.PerformClick()
             Else
