@@ -21,10 +21,8 @@ Public Class FunctionsMenuTests
     Private ReadOnly m_Host As FDeviceManager
 
     Public Sub New()
-        ' The user's data folder (Mono reads it from XDG_DATA_HOME), with the folder the wizard copies the chosen file into.
+        ' The user's data folder (Mono reads it from XDG_DATA_HOME).
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", m_Folder)
-        Directory.CreateDirectory(Path.Combine(m_Folder, "SYVOZA JALNEVO", "PSDA", "Systemdata", "data"))
-        Directory.CreateDirectory(Path.Combine(m_Folder, "SYVOZA JALNEVO", "PSDA\Systemdata\data\"))
         Dim runtime As String = Path.Combine(m_Folder, "runtime")
         Directory.CreateDirectory(runtime)
         For Each entry As Type In {GetType(DRADEVIO.bt.psa.PluginFunction.BulkConfigFileSetting.GUI.CWizardControl), GetType(DRADEVIO.bt.psa.PluginFunction.BulkRootCertificateSetting.GUI.CWizardControl), GetType(DRADEVIO.bt.psa.PluginFunction.BulkCopyPlus.GUI.CWizardControl)}

@@ -156,6 +156,8 @@ Namespace GUI
                 MessageBox.Show(Me, "In use by another job, left out: " + String.Join(", ", skipped.Cast(Of CDeviceManagementInfo)().Select(Function(info) info.RegisterName)), Text)
             End If
 
+            ' The function plug-ins' data folder, where they keep a copy of the file they write (003's settings file).
+            IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) + "\SYVOZA JALNEVO\PSDA\Systemdata\data")
             Dim wizard As Object = Activator.CreateInstance(entry, New Object() {handedOver, MyApp.GuiSettingFile, Me, CAppOption.CreateInstance(MyApp.AppOptionFile)})
             joinEvent(wizard, "OnGetPlugin", "function_GetPlugin")
             joinEvent(wizard, "OnDeviceLockEvent", "function_DeviceLock")
