@@ -86,6 +86,12 @@ Public MustInherit Class CBulkCopyAccess
         Return t Is GetType(String) OrElse t.IsPrimitive OrElse t.IsEnum OrElse t Is GetType(Decimal) OrElse t Is GetType(DateTime)
     End Function
 
+    ''' <summary>The element a property stands for in OpenAPI messages: its XmlElement's name where it gives one.</summary>
+    Private Shared Function ElementNameOf(ByVal p As PropertyInfo) As String
+        Dim element As Xml.Serialization.XmlElementAttribute = CType(Attribute.GetCustomAttribute(p, GetType(Xml.Serialization.XmlElementAttribute)), Xml.Serialization.XmlElementAttribute)
+        Return If(element IsNot Nothing AndAlso element.ElementName <> "", element.ElementName, p.Name)
+    End Function
+
     Private Shared Function PropertyOf(ByVal t As Type, ByVal name As String) As PropertyInfo
         For Each p As PropertyInfo In t.GetProperties()
             If p.Name = name AndAlso p.CanRead AndAlso p.GetIndexParameters().Length = 0 Then Return p
@@ -128,7 +134,7 @@ Public MustInherit Class CBulkCopyAccess
             For Each p As PropertyInfo In value.GetType().GetProperties()
                 If p.GetIndexParameters().Length > 0 OrElse Not p.CanRead OrElse Not p.CanWrite Then Continue For
                 If p.PropertyType IsNot GetType(String) AndAlso Not p.PropertyType.IsClass Then Continue For
-                AppendXml(inner, p.Name, p.GetValue(value, Nothing), depth + 1)
+                AppendXml(inner, ElementNameOf(p), p.GetValue(value, Nothing), depth + 1)
             Next
         End If
         If inner.Length > 0 Then xml.Append("<" & elementName & ">" & inner.ToString() & "</" & elementName & ">")
@@ -138,7 +144,7 @@ Public MustInherit Class CBulkCopyAccess
     Protected Shared Sub FromXml(ByVal element As XmlNode, ByVal target As Object)
         For Each child As XmlNode In element.ChildNodes
             If child.NodeType <> XmlNodeType.Element Then Continue For
-            Dim p As PropertyInfo = PropertyOf(target.GetType(), child.LocalName)
+            Dim p As PropertyInfo = target.GetType().GetProperties().FirstOrDefault(Function(candidate) ElementNameOf(candidate) = child.LocalName AndAlso candidate.GetIndexParameters().Length = 0)
             If p Is Nothing Then Continue For
             If p.PropertyType Is GetType(String) Then
                 If p.CanWrite Then p.SetValue(target, child.InnerText, Nothing)

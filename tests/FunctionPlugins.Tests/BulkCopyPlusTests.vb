@@ -72,11 +72,11 @@ Public Class BulkCopyPlusTests
         Return reports
     End Function
 
-    ''' <summary>The names of the one-touch entries the device holds.</summary>
+    ''' <summary>The names and e-mail addresses of the one-touch entries the device holds.</summary>
     Private Shared Function AbbrNames(ByVal device As OpenApiDevice.DeviceServer) As IEnumerable(Of String)
         Dim req As New AppRequest.AppRequest("127.0.0.1:" & device.Port, 0, False, "", "", New DataModels.ExVersion With {.Major = 3, .Minor = 2})
         Dim reply As String = req.Request("AppReqGetAbbr", 0, 0, "<AppReqGetAbbr><OperatorInfo><AuthKey>" & Login(req) & "</AuthKey></OperatorInfo><AbbrListCondition><ObtainCondition><Type>OffsetList</Type><OffsetRange><Start>1</Start><Length>100</Length></OffsetRange></ObtainCondition></AbbrListCondition></AppReqGetAbbr>")
-        Return Text.RegularExpressions.Regex.Matches(reply, "<Name>([^<]*)</Name>").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Groups(1).Value).ToList()
+        Return Text.RegularExpressions.Regex.Matches(reply, "<Name>([^<]*)</Name>.*?<To>([^<]*)</To>").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Groups(1).Value & " " & m.Groups(2).Value).ToList()
     End Function
 
     Private Shared Function Login(ByVal req As AppRequest.AppRequest) As String
@@ -92,7 +92,7 @@ Public Class BulkCopyPlusTests
             ' source loaded, destination checked, destination written
             Assert.Equal({"stand-in 0:0", "stand-in 1:0", "stand-in 1:0"}, reports)
         End Using
-        Assert.Equal({"Sales", "Support", "Accounts"}, AbbrNames(m_Destination))
+        Assert.Equal({"Sales sales@example.com", "Support support@example.com", "Accounts accounts@example.com"}, AbbrNames(m_Destination))
     End Sub
 
     ''' <summary>

@@ -12,6 +12,7 @@ Namespace Address.Parameter
     #End Region
 
     #Region "Property"
+        <XmlElement(ElementName:="To")> _
         Public Property ToInfo() As String
             Get
                 Return myToInfo
