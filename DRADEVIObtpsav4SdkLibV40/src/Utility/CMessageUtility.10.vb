@@ -1,5 +1,19 @@
-Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Imports System.Xml
+
+
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Container
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.JobManagement.Parameter
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.JobManagement
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Shortcut
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.SMTPAdvancedFDP
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Policy
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Administration.Parameter
+#Else
+Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Container
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address
@@ -9,8 +23,7 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Shortcut
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.SMTPAdvancedFDP
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Policy
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Administration.Parameter
-
-
+#End If
 Namespace Utility
 
 Partial Public Class CMessageUtility

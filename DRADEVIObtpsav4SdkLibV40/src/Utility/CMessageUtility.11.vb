@@ -1,5 +1,11 @@
-Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common
 
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV401
+#Else
+Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV40
+#End If
 Namespace Utility
     ''' <summary>
     ''' CMessageUtility クラス実装
@@ -11,9 +17,9 @@ Namespace Utility
         ''' ProgramkeyメッセージのxmlBodyを生成する。
         ''' </summary>
         ''' <param name="pg">format=</param>
-        Public Shared Function GetProgramKeyMessage(ByVal pg As DataObjectV40.Device.Address.CProgramKey, ByVal MessageNamespace As String) As String
+        Public Shared Function GetProgramKeyMessage(ByVal pg As MFP.Device.Address.CProgramKey, ByVal MessageNamespace As String) As String
             Dim ret As String
-            Dim sub_pg As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKey
+            Dim sub_pg As MFP.Device.Address.CProgramKey
             ' The switch below restores each kept mode from pg after the same fields are cleared
             ' on sub_pg, so the clearing on sub_pg must not reach pg. The caller's preset is only
             ' read here.
@@ -51,7 +57,7 @@ Namespace Utility
                 sub_pg.SendConfiguration.AddressInfo.PhotoData = Nothing
                 ' PhotoEditFlag is an enum, so it is reset to None rather than cleared like the
                 ' other photo fields.
-                sub_pg.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                sub_pg.SendConfiguration.AddressInfo.PhotoEditFlag = MFP.Device.Common.CEnumDefine.EEditFlag.Registered
                 sub_pg.SendConfiguration.AddressInfo.PhotoSize = Nothing
 
                 ' SendMode is matched as an exact, case-sensitive string. A value not listed here,
@@ -447,7 +453,7 @@ Namespace Utility
                 ' After this point cleanup works on the XML text. Plain Replace calls match only
                 ' the exact self-closing form, such as "<Tag />", and leave elements that have
                 ' content.
-                ret = CXmlSerializeUtility.GetSerializedXml(sub_pg, GetType(DataObjectV40.Device.Address.CProgramKey), MessageNamespace)
+                ret = CXmlSerializeUtility.GetSerializedXml(sub_pg, GetType(MFP.Device.Address.CProgramKey), MessageNamespace)
 
                 ' This removes FaxConfiguration only in its empty form. A fax section with any
                 ' child left in it stays.

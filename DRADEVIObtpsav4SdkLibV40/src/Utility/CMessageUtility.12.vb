@@ -1,6 +1,24 @@
 Option Strict On
 Option Explicit On
 
+Imports DRADEVIO.bt.psa.v4.DataObjectV4
+Imports System.IO
+Imports System.Text
+Imports System.Xml
+Imports DRADEVIO.bt.psa.v4.DataConvert.V4.Utilities
+
+
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting.DetailInfo
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting.Permanent
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting.Permanent.Parameter
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.UserAuth
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.UserAuth.Parameter
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.PanelSetting
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV401
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.DetailInfo
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent
@@ -9,13 +27,8 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.Parameter
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.PanelSetting
-Imports DRADEVIO.bt.psa.v4.DataObjectV4
-Imports System.IO
-Imports System.Text
-Imports System.Xml
-Imports DRADEVIO.bt.psa.v4.DataConvert.V4.Utilities
-
-
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV40
+#End If
 Namespace Utility
 
 Partial Public Class CMessageUtility
@@ -207,8 +220,8 @@ Partial Public Class CMessageUtility
         End Try
     End Function
     'V4ライセンス参照設定 XML生成
-    Public Shared Function GetReferLicenceSettingMessage(ByVal ReferLicenceSetting As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CReferLicenceSetting, ByVal MessageNamespace As String) As String
-        Dim ReferLicenceSettingCopy As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CReferLicenceSetting
+    Public Shared Function GetReferLicenceSettingMessage(ByVal ReferLicenceSetting As MFP.Device.AdminSetting.Permanent.CReferLicenceSetting, ByVal MessageNamespace As String) As String
+        Dim ReferLicenceSettingCopy As MFP.Device.AdminSetting.Permanent.CReferLicenceSetting
         ReferLicenceSettingCopy = ReferLicenceSetting.Copy
 
         ''---ファイル名、テンプレートの設定
@@ -225,7 +238,7 @@ Partial Public Class CMessageUtility
             ' matches the ReferLicenceGroup elements. An empty list gives
             ' <ArraySize>0</ArraySize>.
             Xml.Append(String.Format(ReferLicenceGroupArrySizeTemplate, ReferLicenceSetting.ReferLicenceGroupList.Count))
-            For Each ReferLicenceGroup As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.Parameter.CReferLicenceGroup In ReferLicenceSetting.ReferLicenceGroupList
+            For Each ReferLicenceGroup As MFP.Device.AdminSetting.Permanent.Parameter.CReferLicenceGroup In ReferLicenceSetting.ReferLicenceGroupList
                 ' Only ReferGroupName goes through ToSafeHtml. ReferGroupNo and ReferPossibleLevel
                 ' are inserted as they are and must already be valid element text.
                 strReferLicence = String.Format(ReferLicenceGroupTemplate, _
@@ -249,7 +262,7 @@ Partial Public Class CMessageUtility
     ''' <summary>
     ''' There is no Try here, so a Nothing GeneralContact or UserContanct throws to the caller.
     ''' </summary>
-    Public Shared Function GetDeviceInfoDetailSystemMessage(ByVal DeviceGeneralInfo As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.DetailInfo.CDeviceGeneralInfo, ByVal MessageNamespace As String) As String
+    Public Shared Function GetDeviceInfoDetailSystemMessage(ByVal DeviceGeneralInfo As MFP.Device.AdminSetting.DetailInfo.CDeviceGeneralInfo, ByVal MessageNamespace As String) As String
         Dim builder As StringBuilder = New StringBuilder
         builder.Append("<System>")
         builder.Append("<GeneralContact>")
@@ -297,14 +310,14 @@ Partial Public Class CMessageUtility
     '-----------------------------------------------------------------------------------------------------
     ' ［通知登録情報］XML生成<スキャン設定の省略版>
     '-----------------------------------------------------------------------------------------------------
-    Public Shared Function GetPermanentSettingAbbrScanMessage(ByVal Scan As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CScan, _
-                                                              ByVal oldScan As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CScan, _
+    Public Shared Function GetPermanentSettingAbbrScanMessage(ByVal Scan As MFP.Device.AdminSetting.Permanent.CScan, _
+                                                              ByVal oldScan As MFP.Device.AdminSetting.Permanent.CScan, _
                                                               ByVal MessageNamespace As String) As String
 
         ' This builds the abbreviated message, which sends only the lists and ScanDefault that
         ' differ from oldScan. oldScan and the compared members must not be Nothing, and no Try
         ' covers this part.
-        Dim ScanCopy As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CScan
+        Dim ScanCopy As MFP.Device.AdminSetting.Permanent.CScan
         ScanCopy = Scan.Copy
         ' canがフルセット送られてきているか
         Dim isFullCopy As Boolean = False
@@ -337,7 +350,7 @@ Partial Public Class CMessageUtility
             End If
         End With
 
-        Dim xmlstr As String = CXmlSerializeUtility.GetSerializedXml(ScanCopy, GetType(DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CScan), MessageNamespace)
+        Dim xmlstr As String = CXmlSerializeUtility.GetSerializedXml(ScanCopy, GetType(MFP.Device.AdminSetting.Permanent.CScan), MessageNamespace)
         ' 2011/02/21 Add Start
         Dim oXmlDoc As XmlDocument = New XmlDocument
         ' This is outside the Try, so invalid serializer output throws to the caller.
@@ -415,9 +428,9 @@ Partial Public Class CMessageUtility
     '-----------------------------------------------------------------------------------------------------
     ' ［通知登録情報］XML生成<タイマー(イエロー)設定>
     '-----------------------------------------------------------------------------------------------------
-    Public Shared Function GetPermanentSettingWeeklyTimerMessage(ByVal WeeklyTimer As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CWeeklyTimer, ByVal MessageNamespace As String) As String
+    Public Shared Function GetPermanentSettingWeeklyTimerMessage(ByVal WeeklyTimer As MFP.Device.AdminSetting.Permanent.CWeeklyTimer, ByVal MessageNamespace As String) As String
         Dim builder As StringBuilder = New StringBuilder
-        Dim info As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
+        Dim info As MFP.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
         builder.Append("<WeeklyTimer>")
         ' ToLower turns a value like "True" into "true". Every Enable value here must not be
         ' Nothing, or ToLower throws.
@@ -465,14 +478,14 @@ Partial Public Class CMessageUtility
     '-----------------------------------------------------------------------------------------------------
     ' ［通知登録情報］XML生成<TSIヘッダー設定>
     '-----------------------------------------------------------------------------------------------------
-    Public Shared Function GetPermanentSettingTsiMessage(ByVal Tsi As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CTsi, ByVal MessageNamespace As String) As String
+    Public Shared Function GetPermanentSettingTsiMessage(ByVal Tsi As MFP.Device.AdminSetting.Permanent.CTsi, ByVal MessageNamespace As String) As String
         Dim builder As StringBuilder = New StringBuilder
         builder.Append("<TsiConfiguration>")
         builder.Append(String.Format("<Enable>{0}</Enable>", Tsi.Enable.ToLower()))
         builder.Append(String.Format("<NotExistSpecifiedBox>{0}</NotExistSpecifiedBox>", Tsi.NotExistSpecifiedBox))
         builder.Append("<TsiList>")
         builder.Append(String.Format("<ArraySize>{0}</ArraySize>", Tsi.TsiList.Count))
-        For Each info As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.Parameter.CTsiSetting In Tsi.TsiList
+        For Each info As MFP.Device.AdminSetting.Permanent.Parameter.CTsiSetting In Tsi.TsiList
             builder.Append(GetTsiSettingMessage(info, MessageNamespace))
         Next
         builder.Append("</TsiList>")
@@ -483,7 +496,7 @@ Partial Public Class CMessageUtility
     '-----------------------------------------------------------------------------------------------------
     ' ［通知登録情報］XML生成<TSI設定>
     '-----------------------------------------------------------------------------------------------------
-    Public Shared Function GetTsiSettingMessage(ByVal TsiSetting As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.Parameter.CTsiSetting, ByVal MessageNamespace As String) As String
+    Public Shared Function GetTsiSettingMessage(ByVal TsiSetting As MFP.Device.AdminSetting.Permanent.Parameter.CTsiSetting, ByVal MessageNamespace As String) As String
         Dim builder As StringBuilder = New StringBuilder
 
         builder.Append("<Tsi>")
@@ -510,12 +523,12 @@ Partial Public Class CMessageUtility
     '-----------------------------------------------------------------------------------------------------
     ' ［通知登録情報］XML生成<イエロータイマーの使用する曜日設定>
     '-----------------------------------------------------------------------------------------------------
-    Public Shared Function GetWorkingDaySettingListMessage(ByVal WorkingDaySettingCollection As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.Parameter.CWorkingDaySettingCollection, ByVal MessageNamespace As String) As String
+    Public Shared Function GetWorkingDaySettingListMessage(ByVal WorkingDaySettingCollection As MFP.Device.AdminSetting.Permanent.Parameter.CWorkingDaySettingCollection, ByVal MessageNamespace As String) As String
         Dim builder As StringBuilder = New StringBuilder
         builder.Append("<WorkingDaySettingList>")
         ' This is written before the entries and equals the number of WorkingDay elements.
         builder.Append(String.Format("<ArraySize>{0}</ArraySize>", WorkingDaySettingCollection.Count()))
-        For Each info As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.Parameter.CWorkingDay In WorkingDaySettingCollection
+        For Each info As MFP.Device.AdminSetting.Permanent.Parameter.CWorkingDay In WorkingDaySettingCollection
             builder.Append("<WorkingDay>")
             builder.Append(String.Format("<Day>{0}</Day>", info.Day))
             builder.Append(String.Format("<Enable>{0}</Enable>", info.Enable.ToLower))

@@ -7,8 +7,14 @@ Imports System.IO
 
 
 Imports DataObjectV2 = DRADEVIO.bt.psa.v4.DataObjectV2
-Imports DataObject = DRADEVIO.bt.psa.v4.DataObjectV40
 
+#If SDKLIBV401 Then
+Imports DataObject = DRADEVIO.bt.psa.v4.DataObjectV401
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV401
+#Else
+Imports DataObject = DRADEVIO.bt.psa.v4.DataObjectV40
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV40
+#End If
 Namespace Utility
     Partial Public Class CMessageUtility
 
@@ -24,7 +30,7 @@ Namespace Utility
         ''' <reference>
         ''' 　　複合機仕様共通定義書 _##複数項目のXML要素追加ルール
         ''' </reference>
-        Public Shared Function GetPermanentSettingFaxMessage(ByVal PermanentFax As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CPermanentFax, ByVal MessageNamespace As String) As String
+        Public Shared Function GetPermanentSettingFaxMessage(ByVal PermanentFax As MFP.Device.AdminSetting.Permanent.CPermanentFax, ByVal MessageNamespace As String) As String
             ' Element order is fixed by these Append calls. Values are written by String.Format as
             ' they are.
             Dim xmlstr As StringBuilder = New StringBuilder

@@ -1,6 +1,11 @@
 Option Strict On
 Imports System.Xml
 
+#If SDKLIBV401 Then
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV401
+#Else
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV40
+#End If
 Namespace Utility
     Partial Public Class CMessageUtility
 
@@ -14,7 +19,7 @@ Namespace Utility
         ''' Nothing.
         ''' </summary>
         Public Shared Function GetDeviceNetworkSetting_Ipp( _
-                target As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
+                target As MFP.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
             Dim xmlDoc As New XmlDocument
             Dim xml As String
 
@@ -25,7 +30,7 @@ Namespace Utility
 
             Try
 
-                xml = CXmlSerializeUtility.GetSerializedXml(target.Ipp, GetType(DataObjectV40.Device.AdminSetting.Network.CIpp), MessageNamespace)
+                xml = CXmlSerializeUtility.GetSerializedXml(target.Ipp, GetType(MFP.Device.AdminSetting.Network.CIpp), MessageNamespace)
                 xmlDoc.LoadXml(xml)
 
                 Dim namespaceManager As New XmlNamespaceManager(xmlDoc.NameTable)
@@ -68,10 +73,10 @@ Namespace Utility
         End Function
 
         Public Shared Function GetDeviceNetworkSetting_Http( _
-                target As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
+                target As MFP.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
             Dim xmlDoc As New XmlDocument
             Dim xml As String
-            Dim targetChanged As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting
+            Dim targetChanged As MFP.Device.AdminSetting.CDeviceNetworkSetting
 
             ' Copy runs before the Try, so an exception here, such as target being Nothing,
             ' reaches the caller instead of producing Nothing.
@@ -89,7 +94,7 @@ Namespace Utility
                     targetChanged.Http.WebDavServerSetting.CounterPassword = Nothing
                 End If
 
-                xml = CXmlSerializeUtility.GetSerializedXml(targetChanged.Http, GetType(DataObjectV40.Device.AdminSetting.Network.CHttp), MessageNamespace)
+                xml = CXmlSerializeUtility.GetSerializedXml(targetChanged.Http, GetType(MFP.Device.AdminSetting.Network.CHttp), MessageNamespace)
                 xmlDoc.LoadXml(xml)
 
                 Dim namespaceManager As New XmlNamespaceManager(xmlDoc.NameTable)
@@ -128,7 +133,7 @@ Namespace Utility
 
 
         Public Shared Function GetDeviceNetworkSetting_Ldap( _
-                target As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
+                target As MFP.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
             Dim xmlDoc As New XmlDocument
             Dim xml As String
 
@@ -139,7 +144,7 @@ Namespace Utility
 
             Try
 
-                xml = CXmlSerializeUtility.GetSerializedXml(target.Ldap, GetType(DataObjectV40.Device.AdminSetting.Network.CLdap), MessageNamespace)
+                xml = CXmlSerializeUtility.GetSerializedXml(target.Ldap, GetType(MFP.Device.AdminSetting.Network.CLdap), MessageNamespace)
                 xmlDoc.LoadXml(xml)
 
                 Dim namespaceManager As New XmlNamespaceManager(xmlDoc.NameTable)
@@ -177,7 +182,7 @@ Namespace Utility
         End Function
 
         Public Shared Function GetDeviceNetworkSetting_Lpr( _
-                target As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
+                target As MFP.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
             Dim xmlDoc As New XmlDocument
             Dim xml As String
 
@@ -188,7 +193,7 @@ Namespace Utility
 
             Try
 
-                xml = CXmlSerializeUtility.GetSerializedXml(target.Lpr, GetType(DataObjectV40.Device.AdminSetting.Network.CLpr), MessageNamespace)
+                xml = CXmlSerializeUtility.GetSerializedXml(target.Lpr, GetType(MFP.Device.AdminSetting.Network.CLpr), MessageNamespace)
                 xmlDoc.LoadXml(xml)
 
                 Dim namespaceManager As New XmlNamespaceManager(xmlDoc.NameTable)
@@ -220,14 +225,14 @@ Namespace Utility
             End Try
         End Function
         Public Shared Function GetDeviceNetworkSetting_MailReceive( _
-                target As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
+                target As MFP.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
 
 
             Try
 
                 ' The text is returned exactly as serialized, outer element included, unlike the
                 ' methods that return only InnerXml. Any exception yields Nothing.
-                Dim xml As String = CXmlSerializeUtility.GetSerializedXml(target.MailReceive, GetType(DataObjectV40.Device.AdminSetting.Network.CMailReceive), MessageNamespace)
+                Dim xml As String = CXmlSerializeUtility.GetSerializedXml(target.MailReceive, GetType(MFP.Device.AdminSetting.Network.CMailReceive), MessageNamespace)
 
                 Return xml
             Catch ex As Exception
@@ -235,7 +240,7 @@ Namespace Utility
             End Try
         End Function
         Public Shared Function GetDeviceNetworkSetting_MailReceiveSmtp( _
-                target As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
+                target As MFP.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
             Dim xmlDoc As New XmlDocument
             Dim xml As String
 
@@ -246,7 +251,7 @@ Namespace Utility
 
             Try
 
-                xml = CXmlSerializeUtility.GetSerializedXml(target.MailReceiveSmtp, GetType(DataObjectV40.Device.AdminSetting.Network.CMailReceiveSmtp), MessageNamespace)
+                xml = CXmlSerializeUtility.GetSerializedXml(target.MailReceiveSmtp, GetType(MFP.Device.AdminSetting.Network.CMailReceiveSmtp), MessageNamespace)
                 xmlDoc.LoadXml(xml)
 
                 Dim namespaceManager As New XmlNamespaceManager(xmlDoc.NameTable)
@@ -297,10 +302,10 @@ Namespace Utility
             End Try
         End Function
         Public Shared Function GetDeviceNetworkSetting_MailSend(
-                target As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
+                target As MFP.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
             ' The copy and the clearing below run outside the Try, so a failure here reaches the
             ' caller rather than returning Nothing.
-            Dim targetTemp As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting = target.Copy
+            Dim targetTemp As MFP.Device.AdminSetting.CDeviceNetworkSetting = target.Copy
             ' Sizes for a disabled division or a disabled server limit are cleared on the copy, so
             ' a size is only kept where its feature is enabled.
             If (Not targetTemp.MailSend.BinaryDivision.IsEnable) Then
@@ -315,7 +320,7 @@ Namespace Utility
             Dim xml As String
             Try
 
-                xml = CXmlSerializeUtility.GetSerializedXml(targetTemp.MailSend, GetType(DataObjectV40.Device.AdminSetting.Network.CMailSend), MessageNamespace)
+                xml = CXmlSerializeUtility.GetSerializedXml(targetTemp.MailSend, GetType(MFP.Device.AdminSetting.Network.CMailSend), MessageNamespace)
 
                 Return xml
             Catch ex As Exception
@@ -326,7 +331,7 @@ Namespace Utility
 
         End Function
         Public Shared Function GetDeviceNetworkSetting_NetWare( _
-                target As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
+                target As MFP.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
             Dim xmlDoc As New XmlDocument
             Dim xml As String
 
@@ -337,7 +342,7 @@ Namespace Utility
 
             Try
 
-                xml = CXmlSerializeUtility.GetSerializedXml(target.NetWare, GetType(DataObjectV40.Device.AdminSetting.Network.CNetWare), MessageNamespace)
+                xml = CXmlSerializeUtility.GetSerializedXml(target.NetWare, GetType(MFP.Device.AdminSetting.Network.CNetWare), MessageNamespace)
                 xmlDoc.LoadXml(xml)
 
                 Dim namespaceManager As New XmlNamespaceManager(xmlDoc.NameTable)
@@ -388,7 +393,7 @@ Namespace Utility
 
 
         Public Shared Function GetDeviceNetworkSetting_NetworkFax( _
-                target As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
+                target As MFP.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
 
 
 
@@ -396,17 +401,17 @@ Namespace Utility
 
                 ' The text is returned exactly as serialized, outer element included. Any
                 ' exception yields Nothing.
-                Dim xml As String = CXmlSerializeUtility.GetSerializedXml(target.NetworkFax, GetType(DataObjectV40.Device.AdminSetting.Network.CNetworkFax), MessageNamespace)
+                Dim xml As String = CXmlSerializeUtility.GetSerializedXml(target.NetworkFax, GetType(MFP.Device.AdminSetting.Network.CNetworkFax), MessageNamespace)
                 Return xml
             Catch ex As Exception
                 Return Nothing
             End Try
         End Function
         Public Shared Function GetDeviceNetworkSetting_Ntp(
-                target As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
+                target As MFP.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
 
             Try
-                Dim xml As String = CXmlSerializeUtility.GetSerializedXml(target.Ntp, GetType(DataObjectV40.Device.AdminSetting.Network.CNtp), MessageNamespace)
+                Dim xml As String = CXmlSerializeUtility.GetSerializedXml(target.Ntp, GetType(MFP.Device.AdminSetting.Network.CNtp), MessageNamespace)
 
                 Return xml
             Catch ex As Exception
@@ -416,10 +421,10 @@ Namespace Utility
 
 
         Public Shared Function GetDeviceNetworkSetting_OpenApi(
-                target As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
+                target As MFP.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
 
             Try
-                Dim xml As String = CXmlSerializeUtility.GetSerializedXml(target.OpenApiSetting, GetType(DataObjectV40.Device.AdminSetting.Network.COpenAPISetting), MessageNamespace)
+                Dim xml As String = CXmlSerializeUtility.GetSerializedXml(target.OpenApiSetting, GetType(MFP.Device.AdminSetting.Network.COpenAPISetting), MessageNamespace)
 
                 Return xml
             Catch ex As Exception
@@ -428,10 +433,10 @@ Namespace Utility
         End Function
 
         Public Shared Function GetDeviceNetworkSetting_RawPort( _
-                target As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
+                target As MFP.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
             Dim xmlDoc As New XmlDocument
             Dim xml As String
-            Dim targetChanged As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting
+            Dim targetChanged As MFP.Device.AdminSetting.CDeviceNetworkSetting
             ' Copy runs before the Try, so an exception here reaches the caller instead of
             ' producing Nothing.
             targetChanged = target.Copy()
@@ -448,7 +453,7 @@ Namespace Utility
                 For i = 0 To targetChanged.RawPort.PortSettingList.Count - 1
                     targetChanged.RawPort.PortSettingList(i).PrintSetting = Nothing
                 Next
-                xml = CXmlSerializeUtility.GetSerializedXml(targetChanged.RawPort, GetType(DataObjectV40.Device.AdminSetting.Network.CRawPort), MessageNamespace)
+                xml = CXmlSerializeUtility.GetSerializedXml(targetChanged.RawPort, GetType(MFP.Device.AdminSetting.Network.CRawPort), MessageNamespace)
                 xmlDoc.LoadXml(xml)
 
                 Dim namespaceManager As New XmlNamespaceManager(xmlDoc.NameTable)
@@ -488,12 +493,12 @@ Namespace Utility
         End Function
 
         Public Shared Function GetDeviceNetworkSetting_Slp(
-               target As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
+               target As MFP.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
 
             Try
 
 
-                Dim xml As String = CXmlSerializeUtility.GetSerializedXml(target.Slp, GetType(DataObjectV40.Device.AdminSetting.Network.CSlp), MessageNamespace)
+                Dim xml As String = CXmlSerializeUtility.GetSerializedXml(target.Slp, GetType(MFP.Device.AdminSetting.Network.CSlp), MessageNamespace)
 
                 Return xml
             Catch ex As Exception
@@ -501,12 +506,12 @@ Namespace Utility
             End Try
         End Function
         Public Shared Function GetDeviceNetworkSetting_Smime( _
-                target As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
+                target As MFP.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
 
             Try
 
 
-                Dim xml As String = CXmlSerializeUtility.GetSerializedXml(target.Smime, GetType(DataObjectV40.Device.AdminSetting.Network.CSmimeSetting), MessageNamespace)
+                Dim xml As String = CXmlSerializeUtility.GetSerializedXml(target.Smime, GetType(MFP.Device.AdminSetting.Network.CSmimeSetting), MessageNamespace)
 
                 Return xml
             Catch ex As Exception
@@ -514,10 +519,10 @@ Namespace Utility
             End Try
         End Function
         Public Shared Function GetDeviceNetworkSetting_Snmp( _
-                target As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
+                target As MFP.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
             Dim xmlDoc As New XmlDocument
             Dim xml As String
-            Dim targetChanged As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting
+            Dim targetChanged As MFP.Device.AdminSetting.CDeviceNetworkSetting
             ' Copy runs before the Try, so an exception here reaches the caller instead of
             ' producing Nothing.
             targetChanged = target.Copy()
@@ -532,7 +537,7 @@ Namespace Utility
                 ' For each user whose enable flag is not True, that password is cleared on the
                 ' copy. An empty UserList skips the loop.
                 For i = 0 To targetChanged.Snmp.UserList.Count - 1
-                    Dim snmpUserInfo As DataObjectV40.Device.AdminSetting.Network.Parameter.CSnmpUser = targetChanged.Snmp.UserList(i)
+                    Dim snmpUserInfo As MFP.Device.AdminSetting.Network.Parameter.CSnmpUser = targetChanged.Snmp.UserList(i)
                     If (snmpUserInfo.IsEnableAuthPassword <> True) Then
                         snmpUserInfo.AuthPassword = Nothing
                     End If
@@ -541,7 +546,7 @@ Namespace Utility
                     End If
                     snmpUserInfo = Nothing
                 Next
-                xml = CXmlSerializeUtility.GetSerializedXml(targetChanged.Snmp, GetType(DataObjectV40.Device.AdminSetting.Network.CSnmp), MessageNamespace)
+                xml = CXmlSerializeUtility.GetSerializedXml(targetChanged.Snmp, GetType(MFP.Device.AdminSetting.Network.CSnmp), MessageNamespace)
                 xmlDoc.LoadXml(xml)
 
                 Dim namespaceManager As New XmlNamespaceManager(xmlDoc.NameTable)
@@ -584,10 +589,10 @@ Namespace Utility
         ''' targetOld and the compared sections of both objects must be non-null. A null there makes
         ''' Equals throw inside the Try, and the method then returns Nothing.
         ''' </summary>
-        Public Shared Function GetDeviceNetworkSetting_TcpipGeneral(ByVal target As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String, ByVal targetOld As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting) As String
+        Public Shared Function GetDeviceNetworkSetting_TcpipGeneral(ByVal target As MFP.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String, ByVal targetOld As MFP.Device.AdminSetting.CDeviceNetworkSetting) As String
             Dim xmlDoc As New XmlDocument
             Dim xml As String
-            Dim targetChanged As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting
+            Dim targetChanged As MFP.Device.AdminSetting.CDeviceNetworkSetting
             ' Copy runs before the Try, so an exception here, such as target being Nothing,
             ' reaches the caller instead of producing Nothing.
             targetChanged = target.Copy()
@@ -614,7 +619,7 @@ Namespace Utility
                     targetChanged.TcpipGeneral.Address = Nothing
                 End If
 
-                xml = CXmlSerializeUtility.GetSerializedXml(targetChanged.TcpipGeneral, GetType(DataObjectV40.Device.AdminSetting.Network.CTcpipGeneral), MessageNamespace)
+                xml = CXmlSerializeUtility.GetSerializedXml(targetChanged.TcpipGeneral, GetType(MFP.Device.AdminSetting.Network.CTcpipGeneral), MessageNamespace)
                 xmlDoc.LoadXml(xml)
 
                 Dim namespaceManager As New XmlNamespaceManager(xmlDoc.NameTable)
@@ -687,12 +692,12 @@ Namespace Utility
         End Function
 
         Public Shared Function GetDeviceNetworkSetting_TcpSocket( _
-                target As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
+                target As MFP.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
 
 
             Try
 
-                Dim xml As String = CXmlSerializeUtility.GetSerializedXml(target.TcpSocket, GetType(DataObjectV40.Device.AdminSetting.Network.CTcpSocket), MessageNamespace)
+                Dim xml As String = CXmlSerializeUtility.GetSerializedXml(target.TcpSocket, GetType(MFP.Device.AdminSetting.Network.CTcpSocket), MessageNamespace)
 
                 Return xml
             Catch ex As Exception
@@ -700,13 +705,13 @@ Namespace Utility
             End Try
         End Function
         Public Shared Function GetDeviceNetworkSetting_WebService(
-                target As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
+                target As MFP.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
             Dim xmlWs As String
             Dim xmlWd As String
 
             Try
-                xmlWs = CXmlSerializeUtility.GetSerializedXml(target.WebService, GetType(DataObjectV40.Device.AdminSetting.Network.CWebServiceSetting), MessageNamespace)
-                xmlWd = CXmlSerializeUtility.GetSerializedXml(target, GetType(DataObjectV40.Device.AdminSetting.Network.CWebDavSetting), MessageNamespace)
+                xmlWs = CXmlSerializeUtility.GetSerializedXml(target.WebService, GetType(MFP.Device.AdminSetting.Network.CWebServiceSetting), MessageNamespace)
+                xmlWd = CXmlSerializeUtility.GetSerializedXml(target, GetType(MFP.Device.AdminSetting.Network.CWebDavSetting), MessageNamespace)
                 ' The two serialized strings are joined as they are, so the result has two
                 ' top-level elements and cannot be loaded as one XmlDocument.
                 Dim xml As String = xmlWs & xmlWd

@@ -7,6 +7,11 @@ Imports System.Xml.Serialization
 Imports DRADEVIO.bt.psa.v4.Utility.Message
 
 
+#If SDKLIBV401 Then
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV401
+#Else
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV40
+#End If
 Namespace Utility
     Partial Public Class CMessageUtility
         ''' <summary>
@@ -15,7 +20,7 @@ Namespace Utility
         ''' Server lists. If serialization yields an empty string, LoadXml throws and the method
         ''' returns Nothing.
         ''' </summary>
-        Public Shared Function GetDeviceNetworkSetting_WindowsNetwork(ByVal target As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
+        Public Shared Function GetDeviceNetworkSetting_WindowsNetwork(ByVal target As MFP.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
             Dim myDocument As New Xml.XmlDocument
             Dim myNameSpace As Xml.XmlNamespaceManager
             Dim myNodeList As Xml.XmlNodeList
@@ -23,7 +28,7 @@ Namespace Utility
             Dim myArraySizeElement As Xml.XmlElement
             Dim myPartentNode As Xml.XmlNode
             Try
-                myXmlString = CXmlSerializeUtility.GetSerializedXml(target.WindowsNetwork, GetType(DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Network.CWindowsNetwork), MessageNamespace)
+                myXmlString = CXmlSerializeUtility.GetSerializedXml(target.WindowsNetwork, GetType(MFP.Device.AdminSetting.Network.CWindowsNetwork), MessageNamespace)
                 myDocument.LoadXml(myXmlString)
                 myNameSpace = New Xml.XmlNamespaceManager(myDocument.NameTable)
                 myNameSpace.AddNamespace("m", MessageNamespace)
@@ -77,10 +82,10 @@ Namespace Utility
         ''' Returns the serialized WebDav setting whole, with no ArraySize added. A failed
         ''' serialization yields an empty string, and a null target yields Nothing.
         ''' </summary>
-        Public Shared Function GetDeviceNetworkSetting_WebDav(ByVal target As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
+        Public Shared Function GetDeviceNetworkSetting_WebDav(ByVal target As MFP.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
             Try
                 Dim myXmlString As String
-                myXmlString = CXmlSerializeUtility.GetSerializedXml(target.WebDav, GetType(DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Network.CWebDavSetting), MessageNamespace)
+                myXmlString = CXmlSerializeUtility.GetSerializedXml(target.WebDav, GetType(MFP.Device.AdminSetting.Network.CWebDavSetting), MessageNamespace)
                 Return myXmlString
 
             Catch ex As Exception
@@ -94,7 +99,7 @@ Namespace Utility
         ''' children of the first ReferLicence element. It follows the same failure rules as the
         ''' Windows network method.
         ''' </summary>
-        Public Shared Function GetDevicePermanentSetting_ReferLicence(ByVal target As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CReferLicenceSetting, ByVal MessageNamespace As String) As String
+        Public Shared Function GetDevicePermanentSetting_ReferLicence(ByVal target As MFP.Device.AdminSetting.Permanent.CReferLicenceSetting, ByVal MessageNamespace As String) As String
             Dim myDocument As New Xml.XmlDocument
             Dim myNameSpace As Xml.XmlNamespaceManager
             Dim myNodeList As Xml.XmlNodeList
@@ -102,7 +107,7 @@ Namespace Utility
             Dim myArraySizeElement As Xml.XmlElement
             Dim myPartentNode As Xml.XmlNode
             Try
-                myXmlString = CXmlSerializeUtility.GetSerializedXml(target, GetType(DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CReferLicenceSetting), MessageNamespace)
+                myXmlString = CXmlSerializeUtility.GetSerializedXml(target, GetType(MFP.Device.AdminSetting.Permanent.CReferLicenceSetting), MessageNamespace)
                 myDocument.LoadXml(myXmlString)
                 myNameSpace = New Xml.XmlNamespaceManager(myDocument.NameTable)
                 myNameSpace.AddNamespace("m", MessageNamespace)
@@ -135,7 +140,7 @@ Namespace Utility
         ''' Adds an ArraySize element counting the Tsi elements and returns the children of
         ''' TsiConfiguration.
         ''' </summary>
-        Public Shared Function GetTsi(ByVal target As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CTsi, ByVal MessageNamespace As String) As String
+        Public Shared Function GetTsi(ByVal target As MFP.Device.AdminSetting.Permanent.CTsi, ByVal MessageNamespace As String) As String
             Dim myDocument As New Xml.XmlDocument
             Dim myNameSpace As Xml.XmlNamespaceManager
             Dim myNodeList As Xml.XmlNodeList
@@ -143,7 +148,7 @@ Namespace Utility
             Dim myArraySizeElement As Xml.XmlElement
             Dim myPartentNode As Xml.XmlNode
             Try
-                myXmlString = CXmlSerializeUtility.GetSerializedXml(target, GetType(DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CTsi), MessageNamespace)
+                myXmlString = CXmlSerializeUtility.GetSerializedXml(target, GetType(MFP.Device.AdminSetting.Permanent.CTsi), MessageNamespace)
                 myDocument.LoadXml(myXmlString)
                 myNameSpace = New Xml.XmlNamespaceManager(myDocument.NameTable)
                 myNameSpace.AddNamespace("m", MessageNamespace)
@@ -177,10 +182,10 @@ Namespace Utility
         ''' Returns the serialized power setting whole, with no post-processing. A null result means
         ''' an exception was thrown.
         ''' </summary>
-        Public Shared Function GetPowerSetting(ByVal target As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CPower, ByVal MessageNamespace As String) As String
+        Public Shared Function GetPowerSetting(ByVal target As MFP.Device.AdminSetting.Permanent.CPower, ByVal MessageNamespace As String) As String
             Try
                 Dim myPowerXmlString As String
-                myPowerXmlString = CXmlSerializeUtility.GetSerializedXml(target, GetType(DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CPower), MessageNamespace)
+                myPowerXmlString = CXmlSerializeUtility.GetSerializedXml(target, GetType(MFP.Device.AdminSetting.Permanent.CPower), MessageNamespace)
                 Return myPowerXmlString
 
             Catch ex As Exception
@@ -214,8 +219,8 @@ Namespace Utility
         ''' Returns True when Terget is Nothing or every key is processed.
         ''' </summary>
         Public Shared Function CheckHeaderHooterEnable( _
-            ByVal source As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CHeaderFooterInf, _
-            ByRef Terget As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKeyCollection) As Boolean
+            ByVal source As MFP.Device.AdminSetting.Permanent.CHeaderFooterInf, _
+            ByRef Terget As MFP.Device.Address.CProgramKeyCollection) As Boolean
             Dim flag As Boolean
 
             Try
@@ -224,9 +229,9 @@ Namespace Utility
                     Return True
                 End If
 
-                For Each target As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKey In Terget
+                For Each target As MFP.Device.Address.CProgramKey In Terget
                     If target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.IsEnable Then
-                        For Each value As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
+                        For Each value As MFP.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
                             If target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.HeaderFooterID.Equals(value.HeaderFooterID) Then
                                 ' The comparison is exact and case-sensitive. If an ID appears
                                 ' more than once in the list, any entry set to Off disables the
@@ -254,7 +259,7 @@ Namespace Utility
         ''' "210,5" where the decimal separator is a comma. Empty values are skipped. An unparseable
         ''' value returns False, and fields already converted keep their new form.
         ''' </summary>
-        Private Shared Function ChgDecimalpoint(ByRef source As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKey) As Boolean
+        Private Shared Function ChgDecimalpoint(ByRef source As MFP.Device.Address.CProgramKey) As Boolean
             Try
                 With source.ScanConfiguration
                     With .OriginalSize

@@ -1,10 +1,8 @@
 Imports System.Xml
 Imports System.IO
 Imports System.Runtime.InteropServices
-Imports WELTAREL_Core = DRADEVIO.bt.psa.v4.DataObjectV40
 Imports WELTAREL_Core5 = DRADEVIO.bt.psa.v4.DataObjectV32
 Imports WELTAREL_Core4 = DRADEVIO.bt.psa.v4.DataObjectV31
-Imports WELTAREL_Conv = DRADEVIO.bt.psa.v4.DataConvertV40
 Imports SDK_Core = DRADEVIO.Psp.Sdk.v3.DataObjectV2
 Imports SDK_Common = DRADEVIO.Psp.Sdk.v3.DataObjectInterface.Common
 Imports SDK_Device = DRADEVIO.Psp.Sdk.v3.DataObjectInterface.Device
@@ -12,6 +10,15 @@ Imports SDK_Job = DRADEVIO.Psp.Sdk.v3.DataObjectInterface.Job
 Imports SDK_JobTemplate = DRADEVIO.Psp.Sdk.v3.DataObjectInterface.JobTemplate
 Imports SDK_Bnrf = DRADEVIO.Psp.Sdk.v3.DataObjectInterface.Bnrf
 
+#If SDKLIBV401 Then
+Imports WELTAREL_Core = DRADEVIO.bt.psa.v4.DataObjectV401
+Imports WELTAREL_Conv = DRADEVIO.bt.psa.v4.DataConvertV401
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV401
+#Else
+Imports WELTAREL_Core = DRADEVIO.bt.psa.v4.DataObjectV40
+Imports WELTAREL_Conv = DRADEVIO.bt.psa.v4.DataConvertV40
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV40
+#End If
 Namespace Utility
 
     Partial Public Class CMessageUtility
@@ -94,7 +101,7 @@ Namespace Utility
                     Next
 
                     If flagTrackID Then
-                        Dim trackCounter As DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.Parameter.CTrackCounter = trackLst(iRow).TrackCounter
+                        Dim trackCounter As MFP.Device.UserAuth.Parameter.CTrackCounter = trackLst(iRow).TrackCounter
                         xnd = xdoc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterList")
                         If Not xnd Is Nothing Then
                             ' The list is rebuilt rather than appended to, so counters from an

@@ -1,9 +1,15 @@
 Imports System.Xml
 Imports System.Xml.Serialization
+
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting.Network
+Imports KDF = DRADEVIO.bt.psa.v4.DataObjectV401
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Network
 Imports KDF = DRADEVIO.bt.psa.v4.DataObjectV40
-
+#End If
 Namespace Utility
   Partial Public Class CMessageUtility
 

@@ -1,6 +1,10 @@
-Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Imports System.Xml
 
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+#Else
+Imports DRADEVIO.bt.psa.v4.DataObjectV40
+#End If
 Namespace Utility
     Partial Public Class CMessageUtility
 

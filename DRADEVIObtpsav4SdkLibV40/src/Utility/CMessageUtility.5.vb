@@ -5,8 +5,14 @@ Imports DRADEVIO.BT.PSA.v4.Define.v4
 
 Imports DRADEVIO.BT.PSA.v4.Plugin
 
-Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminInfo.PartStatus
 
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminInfo.PartStatus
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV401
+#Else
+Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminInfo.PartStatus
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV40
+#End If
 Namespace Utility
 
     Partial Public Class CMessageUtility
@@ -23,7 +29,7 @@ Namespace Utility
         ''' <remarks>v2.0で追加対応</remarks>
 
         Public Shared Function SetAlertSetting(ByVal xmlMessage As String, ByVal MessageNamespace As String, _
-                                              ByRef Alert As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CAlert) As Boolean
+                                              ByRef Alert As MFP.Device.AdminSetting.Permanent.CAlert) As Boolean
             Dim xmldoc As New XmlDocument
 
             ' Without a resolver, LoadXml does not fetch external DTDs or entities the message
@@ -82,7 +88,7 @@ Namespace Utility
         ''' <remarks></remarks>
 
         Public Shared Function SetCopyConfiguration(ByVal xmlMessage As String, ByVal MessageNamespace As String, _
-                                              ByRef CopyConfiguration As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CCopyConfiguration) As Boolean
+                                              ByRef CopyConfiguration As MFP.Device.Address.CCopyConfiguration) As Boolean
             Dim xmldoc As New XmlDocument
 
             xmldoc.XmlResolver = Nothing
@@ -115,7 +121,7 @@ Namespace Utility
         ''' <returns></returns>
         ''' <remarks>v2.0で追加対応</remarks>
         Public Shared Function SetPowerSetting(ByVal xmlMessage As String, ByVal MessageNamespace As String, _
-                                             ByRef Power As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CPower) As Boolean
+                                             ByRef Power As MFP.Device.AdminSetting.Permanent.CPower) As Boolean
             Dim xmldoc As New XmlDocument
             Dim xns As XmlNamespaceManager
 
@@ -129,14 +135,14 @@ Namespace Utility
             ' caller on markup the serializer cannot map.
             Dim NodeComponent As XmlNode = xmldoc.SelectSingleNode("//Power")
             Dim obj As Object
-            Dim xs As New XmlSerializer(GetType(DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CPower))
+            Dim xs As New XmlSerializer(GetType(MFP.Device.AdminSetting.Permanent.CPower))
             ' Only the Power subtree is handed to XmlSerializer, so that element is the root the
             ' serializer reads.
             obj = xs.Deserialize(New StringReader(NodeComponent.OuterXml))
             If obj IsNot Nothing Then
                 ' The caller's variable is replaced with a new object rather than filled in.
                 ' References held elsewhere to the old CPower do not see the new values.
-                Power = CType(obj, DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CPower)
+                Power = CType(obj, MFP.Device.AdminSetting.Permanent.CPower)
                 Return True
             End If
             Return False
@@ -153,11 +159,11 @@ Namespace Utility
         ''' <returns></returns>
         ''' <remarks></remarks>
         Public Shared Function SetWeeklyTimer(ByVal xmlMessage As String, ByVal MessageNamespace As String, _
-                                            ByRef WeeklyTimer As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CWeeklyTimer) As Boolean
+                                            ByRef WeeklyTimer As MFP.Device.AdminSetting.Permanent.CWeeklyTimer) As Boolean
             Dim xmldoc As New XmlDocument
             Dim xns As XmlNamespaceManager
             Dim NodeComponent As XmlNode
-            Dim weeklytimersetting As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
+            Dim weeklytimersetting As MFP.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
 
             xmldoc.XmlResolver = Nothing
             xmldoc.LoadXml(xmlMessage)
@@ -187,12 +193,12 @@ Namespace Utility
                 WeeklyTimer.WeeklyTimerSettingList = Nothing
                 ' The list is rebuilt on each call, so earlier entries are dropped. If a later
                 ' setting fails, the list holds only the settings read before it.
-                WeeklyTimer.WeeklyTimerSettingList = New DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection
+                WeeklyTimer.WeeklyTimerSettingList = New MFP.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection
                 Dim index As Integer = 0
                 For Each Setting As XmlNode In SettingNodeList
                     NodeComponent = Setting
 
-                    weeklytimersetting = New DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
+                    weeklytimersetting = New MFP.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
                     ' A path starting with // searches the whole document, not just Setting. Each
                     ' call therefore returns this field from every WeeklyTimerSetting, and
                     ' Item(index) picks the one belonging to the current node. For example, with
@@ -230,12 +236,12 @@ Namespace Utility
         ''' <returns></returns>
         ''' <remarks></remarks>
         Public Shared Function SetWorkingDaySetting(ByVal xmlMessage As String, ByVal MessageNamespace As String, _
-                                              ByRef WorkingDaySetting As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CWorkingDaySetting) As Boolean
+                                              ByRef WorkingDaySetting As MFP.Device.AdminSetting.Permanent.CWorkingDaySetting) As Boolean
             Dim xmldoc As New XmlDocument
             Dim xns As XmlNamespaceManager
             Dim NodeComponent As XmlNode
 
-            Dim MyblnWork As DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.Parameter.CWorkingDay
+            Dim MyblnWork As MFP.Device.AdminSetting.Permanent.Parameter.CWorkingDay
             Dim strYear As String = "" : Dim strMonth As String = ""
 
             xmldoc.XmlResolver = Nothing
@@ -256,7 +262,7 @@ Namespace Utility
                 ' one.
                 Dim NewsNodeList As XmlNodeList = xmldoc.SelectNodes("//WorkingDaySettingList/WorkingDay")
                 For Each News As XmlNode In NewsNodeList
-                    MyblnWork = New DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.Parameter.CWorkingDay
+                    MyblnWork = New MFP.Device.AdminSetting.Permanent.Parameter.CWorkingDay
                     MyblnWork.Year = strYear
                     MyblnWork.Month = strMonth
                     MyblnWork.Enable = News.SelectNodes("//WorkingDay/Enable/text()").Item(i).Value
@@ -631,7 +637,7 @@ Namespace Utility
         ''' <returns></returns>
         ''' <remarks>CControllerのみ、v2.1で追加対応</remarks>
         Public Shared Function SetBoxConfiguration(ByVal xmlMessage As String, ByVal MessageNamespace As String, _
-                                              ByRef BoxConfigurationInfo As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Box.CBoxConfigurationInfo) As Boolean
+                                              ByRef BoxConfigurationInfo As MFP.Device.Box.CBoxConfigurationInfo) As Boolean
             Dim xmldoc As New XmlDocument
             xmldoc.XmlResolver = Nothing
             xmldoc.LoadXml(xmlMessage)

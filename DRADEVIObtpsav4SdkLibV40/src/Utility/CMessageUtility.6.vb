@@ -1,11 +1,19 @@
 Imports System.Xml
+Imports System.Xml.Serialization
+
+
+
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataConvertV401
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV401
+#Else
 Imports DRADEVIO.bt.psa.v4.DataConvertV40
 Imports DRADEVIO.bt.psa.v4.DataObjectV40
-Imports System.Xml.Serialization
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device
-
-
-
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV40
+#End If
 Namespace Utility
 Partial Public Class CMessageUtility
 
@@ -17,16 +25,16 @@ Partial Public Class CMessageUtility
     ''' four blocks finish. An absent list element gives an empty list, not a failure.
     ''' </summary>
     Public Shared Function SetCounter_Total(ByVal xmlMessage As String, ByVal MessageNamespace As String, _
-                            ByRef CounterInfo As DataObjectV40.Device.AdminInfo.CDeviceCounterInfo) As Boolean
+                            ByRef CounterInfo As MFP.Device.AdminInfo.CDeviceCounterInfo) As Boolean
         Dim XMLDoc As New XmlDocument
         Dim Mng As XmlNamespaceManager
         Dim appNode As XmlNode
         Dim i As Integer
         Dim TmpNodeList As XmlNodeList
-        Dim TotalCounterInfo As DataObjectV40.Device.AdminInfo.Counter.Parameter.CTotalCounterInfo
-        Dim CopyCounterInfo As DataObjectV40.Device.AdminInfo.Counter.Parameter.CCopyCounterInfo
-        Dim PrintCounterInfo As DataObjectV40.Device.AdminInfo.Counter.Parameter.CPrintCounterInfo
-        Dim ScanFaxCounterInfo As DataObjectV40.Device.AdminInfo.Counter.Parameter.CScanFaxCounterInfo
+        Dim TotalCounterInfo As MFP.Device.AdminInfo.Counter.Parameter.CTotalCounterInfo
+        Dim CopyCounterInfo As MFP.Device.AdminInfo.Counter.Parameter.CCopyCounterInfo
+        Dim PrintCounterInfo As MFP.Device.AdminInfo.Counter.Parameter.CPrintCounterInfo
+        Dim ScanFaxCounterInfo As MFP.Device.AdminInfo.Counter.Parameter.CScanFaxCounterInfo
         Dim work_message As String = ""
         Dim shavedMessage As String = ""
 
@@ -51,9 +59,9 @@ Partial Public Class CMessageUtility
                 ' keep their new contents, and the failing list holds only the entries read before
                 ' the error.
                 CounterInfo.TotalCounterInfoList = Nothing
-                CounterInfo.TotalCounterInfoList = New DataObjectV40.Device.AdminInfo.Counter.CTotalCounterInfoList
+                CounterInfo.TotalCounterInfoList = New MFP.Device.AdminInfo.Counter.CTotalCounterInfoList
                 For Each appNode In TmpNodeList
-                    TotalCounterInfo = New DataObjectV40.Device.AdminInfo.Counter.Parameter.CTotalCounterInfo
+                    TotalCounterInfo = New MFP.Device.AdminInfo.Counter.Parameter.CTotalCounterInfo
 
                     ' Both paths start with "//", so they search the whole document, not just
                     ' appNode. Entry i takes the i-th Type and the i-th Count in document order.
@@ -81,9 +89,9 @@ Partial Public Class CMessageUtility
                 i = 0
                 TmpNodeList = XMLDoc.SelectNodes("//UserCounterInfo/CopyCounterList/CopyCounter")
                 CounterInfo.CopyCounterInfoList = Nothing
-                CounterInfo.CopyCounterInfoList = New DataObjectV40.Device.AdminInfo.Counter.CCopyCounterInfoList
+                CounterInfo.CopyCounterInfoList = New MFP.Device.AdminInfo.Counter.CCopyCounterInfoList
                 For Each appNode In TmpNodeList
-                    CopyCounterInfo = New DataObjectV40.Device.AdminInfo.Counter.Parameter.CCopyCounterInfo
+                    CopyCounterInfo = New MFP.Device.AdminInfo.Counter.Parameter.CCopyCounterInfo
 
                     ' Same rule as the TotalCounter block: the i-th CopyCounter takes the i-th
                     ' Type and Count found anywhere in the document.
@@ -107,9 +115,9 @@ Partial Public Class CMessageUtility
                 i = 0
                 TmpNodeList = XMLDoc.SelectNodes("//UserCounterInfo/PrintCounterList/PrintCounter")
                 CounterInfo.PrintCounterInfoList = Nothing
-                CounterInfo.PrintCounterInfoList = New DataObjectV40.Device.AdminInfo.Counter.CPrintCounterInfoList
+                CounterInfo.PrintCounterInfoList = New MFP.Device.AdminInfo.Counter.CPrintCounterInfoList
                 For Each appNode In TmpNodeList
-                    PrintCounterInfo = New DataObjectV40.Device.AdminInfo.Counter.Parameter.CPrintCounterInfo
+                    PrintCounterInfo = New MFP.Device.AdminInfo.Counter.Parameter.CPrintCounterInfo
 
                     ' Same rule: each PrintCounter needs both Type and Count, or later entries
                     ' take their neighbours' values.
@@ -133,9 +141,9 @@ Partial Public Class CMessageUtility
                 i = 0
                 TmpNodeList = XMLDoc.SelectNodes("//UserCounterInfo/ScanFaxCounterList/ScanFaxCounter")
                 CounterInfo.ScanFaxCounterInfoList = Nothing
-                CounterInfo.ScanFaxCounterInfoList = New DataObjectV40.Device.AdminInfo.Counter.CScanFaxCounterInfoList
+                CounterInfo.ScanFaxCounterInfoList = New MFP.Device.AdminInfo.Counter.CScanFaxCounterInfoList
                 For Each appNode In TmpNodeList
-                    ScanFaxCounterInfo = New DataObjectV40.Device.AdminInfo.Counter.Parameter.CScanFaxCounterInfo
+                    ScanFaxCounterInfo = New MFP.Device.AdminInfo.Counter.Parameter.CScanFaxCounterInfo
 
                     ' Same rule: each ScanFaxCounter needs both Type and Count, or later entries
                     ' take their neighbours' values.
@@ -165,13 +173,13 @@ Partial Public Class CMessageUtility
     ''' inside the Try and the function returns False.
     ''' </summary>
     Public Shared Function SetCounter_BySize(ByVal xmlMessage As String, ByVal MessageNamespace As String, _
-                            ByRef CounterInfo As DataObjectV40.Device.AdminInfo.CDeviceCounterInfo) As Boolean
+                            ByRef CounterInfo As MFP.Device.AdminInfo.CDeviceCounterInfo) As Boolean
         Dim XMLDoc As New XmlDocument
         Dim Mng As XmlNamespaceManager
         Dim appNode As XmlNode
         Dim i As Integer
         Dim TmpNodeList As XmlNodeList
-        Dim BySizeCounterInfo As DataObjectV40.Device.AdminInfo.Counter.Parameter.CBySizeCounterInfo
+        Dim BySizeCounterInfo As MFP.Device.AdminInfo.Counter.Parameter.CBySizeCounterInfo
 
         XMLDoc.XmlResolver = Nothing
         XMLDoc.LoadXml(xmlMessage)
@@ -184,9 +192,9 @@ Partial Public Class CMessageUtility
                 i = 0
                 TmpNodeList = XMLDoc.SelectNodes("//BySizeCounterInfoList/BySizeCounterInfo")
                 CounterInfo.DetailCounterInfo.BySizeCounterInfoList = Nothing
-                CounterInfo.DetailCounterInfo.BySizeCounterInfoList = New DataObjectV40.Device.AdminInfo.Counter.Parameter.CBySizeCounterInfoList
+                CounterInfo.DetailCounterInfo.BySizeCounterInfoList = New MFP.Device.AdminInfo.Counter.Parameter.CBySizeCounterInfoList
                 For Each appNode In TmpNodeList
-                    BySizeCounterInfo = New DataObjectV40.Device.AdminInfo.Counter.Parameter.CBySizeCounterInfo
+                    BySizeCounterInfo = New MFP.Device.AdminInfo.Counter.Parameter.CBySizeCounterInfo
 
                     ' Four values are matched by position across the whole document. If the second
                     ' entry lacks Index, it takes the third entry's Index, and the read for the
@@ -220,7 +228,7 @@ Partial Public Class CMessageUtility
     ''' caller receives the entries read so far, together with False.
     ''' </summary>
     Public Shared Function SetConsumableList(ByVal xmlMessage As String, ByVal MessageNamespace As String, _
-                             ByRef ConsumableList As DataObjectV40.Device.AdminInfo.CConsumableList) As Boolean
+                             ByRef ConsumableList As MFP.Device.AdminInfo.CConsumableList) As Boolean
 
         Dim XMLDoc As New XmlDocument
         Dim Mng As XmlNamespaceManager
@@ -235,7 +243,7 @@ Partial Public Class CMessageUtility
         ConsumableList = Nothing
 
         Dim appNode As XmlNode
-        Dim Consumable As DataObjectV40.Device.AdminInfo.Comsumable.CConsumable
+        Dim Consumable As MFP.Device.AdminInfo.Comsumable.CConsumable
         Dim TmpNodeList As XmlNodeList
 
         Try
@@ -243,9 +251,9 @@ Partial Public Class CMessageUtility
             i = 0
             TmpNodeList = XMLDoc.SelectNodes("//ConsumableList/Consumable")
             ConsumableList = Nothing
-            ConsumableList = New DataObjectV40.Device.AdminInfo.CConsumableList
+            ConsumableList = New MFP.Device.AdminInfo.CConsumableList
             For Each appNode In TmpNodeList
-                Consumable = New DataObjectV40.Device.AdminInfo.Comsumable.CConsumable
+                Consumable = New MFP.Device.AdminInfo.Comsumable.CConsumable
 
                 ' Same whole-document positional rule as the counters. Each node goes through
                 ' isNullStr instead of having .Value read directly.
@@ -288,12 +296,12 @@ Partial Public Class CMessageUtility
     ''' Nothing.
     ''' </summary>
     Public Shared Function SetReferLicenceSetting(ByVal xmlMessage As String, ByVal MessageNamespace As String, _
-            ByRef ReferLicenceSetting As DataObjectV40.Device.AdminSetting.Permanent.CReferLicenceSetting) As Integer
+            ByRef ReferLicenceSetting As MFP.Device.AdminSetting.Permanent.CReferLicenceSetting) As Integer
 
         Dim XMLDoc As New XmlDocument
         Dim Mng As XmlNamespaceManager
         Dim appNode As XmlNode
-        Dim Group As DataObjectV40.Device.AdminSetting.Permanent.Parameter.CReferLicenceGroup
+        Dim Group As MFP.Device.AdminSetting.Permanent.Parameter.CReferLicenceGroup
         Dim TmpNodeList As XmlNodeList = Nothing
 
         XMLDoc.XmlResolver = Nothing
@@ -308,7 +316,7 @@ Partial Public Class CMessageUtility
                             "//ReferLicenceGroup")
 
             For Each appNode In TmpNodeList
-                Group = New DataObjectV40.Device.AdminSetting.Permanent.Parameter.CReferLicenceGroup
+                Group = New MFP.Device.AdminSetting.Permanent.Parameter.CReferLicenceGroup
                 ' Each group is reparsed from its own OuterXml, so the "//" paths in
                 ' SetReferLicenceGroup see only that one group. Its Boolean result is ignored, so
                 ' a group that failed partway is still added.
@@ -400,7 +408,7 @@ Partial Public Class CMessageUtility
     ''' Also returns True when no ReferLicenceGroup element exists, leaving the group unchanged.
     ''' </summary>
     Public Shared Function SetReferLicenceGroup(ByVal xmlMessage As String, ByVal MessageNamespace As String, _
-            ByRef ReferLicenceGroup As DataObjectV40.Device.AdminSetting.Permanent.Parameter.CReferLicenceGroup) As Boolean
+            ByRef ReferLicenceGroup As MFP.Device.AdminSetting.Permanent.Parameter.CReferLicenceGroup) As Boolean
 
         Dim XMLDoc As New XmlDocument
         Dim Mng As XmlNamespaceManager
@@ -478,7 +486,7 @@ Partial Public Class CMessageUtility
     ''' kept.
     ''' </summary>
     Public Shared Function SetAddressConfiguration(ByVal xmlMessage As String, ByVal MessageNamespace As String, _
-            ByRef Address As DataObjectV40.Device.CAddress) As Boolean
+            ByRef Address As MFP.Device.CAddress) As Boolean
 
         Dim XMLDoc As New XmlDocument
         Dim Mng As XmlNamespaceManager
@@ -542,7 +550,7 @@ Partial Public Class CMessageUtility
     ''' number matches no entry is dropped. Returns the number of Abbr nodes in the message, not the
     ''' number replaced.
     ''' </summary>
-    Public Shared Function SetAbbrList(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef AbbrCollection As DataObjectV40.Device.Address.CAbbrCollection) As Integer
+    Public Shared Function SetAbbrList(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef AbbrCollection As MFP.Device.Address.CAbbrCollection) As Integer
         Dim XMLDoc As New XmlDocument
         ' Whitespace-only text survives into OuterXml, so an element holding only spaces keeps
         ' them when SetAbbr reparses it.
@@ -551,7 +559,7 @@ Partial Public Class CMessageUtility
         XMLDoc.LoadXml(xmlMessage)
         Dim Mng As XmlNamespaceManager
         Dim appNode As XmlNode
-        Dim Abbr As DataObjectV40.Device.Address.CAbbr
+        Dim Abbr As MFP.Device.Address.CAbbr
         Dim appNodeList As XmlNodeList
         Dim abbrNo As Integer
         Mng = New XmlNamespaceManager( _
@@ -561,7 +569,7 @@ Partial Public Class CMessageUtility
         Try
             appNodeList = XMLDoc.SelectNodes("//Abbr")
             For Each appNode In appNodeList
-                Abbr = New DataObjectV40.Device.Address.CAbbr
+                Abbr = New MFP.Device.Address.CAbbr
                 ' SetAbbr replaces Abbr through ByRef with the deserialized object, so the New
                 ' instance above is discarded. A deserialization error lands in the Catch below
                 ' and returns 0, keeping the replacements already made.
@@ -589,13 +597,13 @@ Partial Public Class CMessageUtility
     ''' Appends every BoxInfo to UserBoxList with no duplicate check. Returns 0 when the list is
     ''' Nothing.
     ''' </summary>
-    Public Shared Function SetBoxList(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef UserBoxList As DataObjectV40.Device.Box.CUserBoxList) As Integer
+    Public Shared Function SetBoxList(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef UserBoxList As MFP.Device.Box.CUserBoxList) As Integer
         Dim XMLDoc As New XmlDocument
         XMLDoc.XmlResolver = Nothing
         XMLDoc.LoadXml(xmlMessage)
         Dim Mng As XmlNamespaceManager
         Dim appNode As XmlNode
-        Dim box As DataObjectV40.Device.Box.CBoxInfo
+        Dim box As MFP.Device.Box.CBoxInfo
         Dim appNodeList As XmlNodeList
         Mng = New XmlNamespaceManager( _
                  XMLDoc.NameTable)
@@ -609,7 +617,7 @@ Partial Public Class CMessageUtility
 
             For Each appNode In appNodeList
 
-                box = New DataObjectV40.Device.Box.CBoxInfo
+                box = New MFP.Device.Box.CBoxInfo
                 ' SetBox's result is ignored, so a box with a missing required field is still
                 ' added, holding whatever was read before the failure.
                 SetBox(appNode.OuterXml, MessageNamespace, box)
@@ -631,13 +639,13 @@ Partial Public Class CMessageUtility
     ''' is dropped. Returns the GroupAbbr node count, not the number replaced.
     ''' </summary>
     Public Shared Function SetGroupAbbrList(ByVal xmlMessage As String, ByVal MessageNamespace As String, _
-                ByRef GroupAbbrCollection As DataObjectV40.Device.Address.CGroupAbbrCollection) As Integer
+                ByRef GroupAbbrCollection As MFP.Device.Address.CGroupAbbrCollection) As Integer
         Dim XMLDoc As New XmlDocument
         XMLDoc.XmlResolver = Nothing
         XMLDoc.LoadXml(xmlMessage)
         Dim Mng As XmlNamespaceManager
         Dim appNode As XmlNode
-        Dim GroupAbbr As DataObjectV40.Device.Address.CGroupAbbr
+        Dim GroupAbbr As MFP.Device.Address.CGroupAbbr
         Dim appNodeList As XmlNodeList
         Dim i As Integer
         Mng = New XmlNamespaceManager( _
@@ -650,7 +658,7 @@ Partial Public Class CMessageUtility
             appNodeList = XMLDoc.SelectNodes("//GroupAbbr")
 
             For Each appNode In appNodeList
-                GroupAbbr = New DataObjectV40.Device.Address.CGroupAbbr()
+                GroupAbbr = New MFP.Device.Address.CGroupAbbr()
                 SetGroupAbbr(appNode.OuterXml, MessageNamespace, GroupAbbr)
 
                 ' Scans indices 0 through 1999, which is 2000 slots, and stops at the first match.
@@ -681,7 +689,7 @@ Partial Public Class CMessageUtility
     ''' pass straight through to SetProgramKey.
     ''' </summary>
     Public Shared Function SetProgramKeyList(ByVal xmlMessage As String, ByVal MessageNamespace As String, _
-                                           ByRef ProgramKeyCollection As DataObjectV40.Device.Address.CProgramKeyCollection, _
+                                           ByRef ProgramKeyCollection As MFP.Device.Address.CProgramKeyCollection, _
                                             ByVal isCompactXPS As Boolean, ByVal isHdd As Boolean) As Integer
 
         Dim XMLDoc As New XmlDocument
@@ -690,7 +698,7 @@ Partial Public Class CMessageUtility
         XMLDoc.LoadXml(xmlMessage)
         Dim Mng As XmlNamespaceManager
         Dim appNode As XmlNode
-        Dim ProgramKey As DataObjectV40.Device.Address.CProgramKey
+        Dim ProgramKey As MFP.Device.Address.CProgramKey
         Dim appNodeList As XmlNodeList
         Dim ProgramNo As Integer
         Mng = New XmlNamespaceManager( _
@@ -702,7 +710,7 @@ Partial Public Class CMessageUtility
             appNodeList = XMLDoc.SelectNodes("//ProgramKey")
 
             For Each appNode In appNodeList
-                ProgramKey = New DataObjectV40.Device.Address.CProgramKey()
+                ProgramKey = New MFP.Device.Address.CProgramKey()
                 SetProgramKey(appNode.OuterXml, MessageNamespace, ProgramKey, isCompactXPS, isHdd)
 
                 For ProgramNo = 0 To ProgramKeyCollection.Count - 1
@@ -731,7 +739,7 @@ Partial Public Class CMessageUtility
     ''' function returns False with the fields read so far kept.
     ''' </summary>
     Public Shared Function SetBox(ByVal xmlMessage As String, ByVal MessageNamespace As String, _
-            ByRef box As DataObjectV40.Device.Box.CBoxInfo) As Boolean
+            ByRef box As MFP.Device.Box.CBoxInfo) As Boolean
 
         Dim XMLDoc As New XmlDocument
         Dim Mng As XmlNamespaceManager
@@ -816,7 +824,7 @@ Partial Public Class CMessageUtility
     ''' There is no Try here, so malformed XML, or a root element that XmlSerializer cannot map to
     ''' CAbbr, throws to the caller. On success Abbr is replaced by a new object marked Update.
     ''' </summary>
-    Public Shared Function SetAbbr(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef Abbr As DataObjectV40.Device.Address.CAbbr) As Boolean
+    Public Shared Function SetAbbr(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef Abbr As MFP.Device.Address.CAbbr) As Boolean
         Dim XMLDoc As New XmlDocument
         XMLDoc.PreserveWhitespace = True
         XMLDoc.XmlResolver = Nothing
@@ -824,11 +832,11 @@ Partial Public Class CMessageUtility
 
         Dim xmlOut As XmlNodeReader = New XmlNodeReader(XMLDoc.DocumentElement)
 
-        Dim xmlSerializer As XmlSerializer = New XmlSerializer(GetType(DataObjectV40.Device.Address.CAbbr))
+        Dim xmlSerializer As XmlSerializer = New XmlSerializer(GetType(MFP.Device.Address.CAbbr))
         Dim AbbrBody As Object = xmlSerializer.Deserialize(xmlOut)
 
         If AbbrBody IsNot Nothing Then
-            Abbr = CType(AbbrBody, DataObjectV40.Device.Address.CAbbr)
+            Abbr = CType(AbbrBody, MFP.Device.Address.CAbbr)
             Abbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
             Return True
         Else

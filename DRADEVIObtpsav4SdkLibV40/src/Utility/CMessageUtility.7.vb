@@ -1,6 +1,17 @@
 Imports System.Xml.Serialization
 Imports System.Xml
 Imports System.IO
+
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Converter
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.UserAuth
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting.Permanent
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting.Permanent.Parameter
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address.Parameter
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV401
+#Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV40.Converter
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent
@@ -8,12 +19,13 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.Parameter
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.Parameter
-
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV40
+#End If
 Namespace Utility
     Partial Public Class CMessageUtility
 
         Public Shared Function SetGroupAbbr(ByVal xmlMessage As String, _
-              ByVal MessageNamespace As String, ByRef GroupAbbr As DataObjectV40.Device.Address.CGroupAbbr) As Boolean
+              ByVal MessageNamespace As String, ByRef GroupAbbr As MFP.Device.Address.CGroupAbbr) As Boolean
 
             ' The whole message is read as a CGroupAbbr, so its root element must be the one this
             ' type expects. A mismatch makes Deserialize throw rather than return False.
@@ -22,8 +34,8 @@ Namespace Utility
             obj = SerialzedObject.Deserialize(New StringReader(xmlMessage))
 
             If Not (obj Is Nothing) Then
-                GroupAbbr = DirectCast(obj, DataObjectV40.Device.Address.CGroupAbbr)
-                GroupAbbr.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                GroupAbbr = DirectCast(obj, MFP.Device.Address.CGroupAbbr)
+                GroupAbbr.EditFlag = MFP.Device.Common.CEnumDefine.EEditFlag.Registered
 
                 Return True
             Else
@@ -67,7 +79,7 @@ Namespace Utility
                         End If
                     End With
                 End If
-                ProgramKey.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                ProgramKey.EditFlag = MFP.Device.Common.CEnumDefine.EEditFlag.Registered
 
                 Return True
             Else
@@ -76,7 +88,7 @@ Namespace Utility
         End Function
 
         Public Shared Function SetAuthentication(ByVal xmlMessage As String, _
-              ByVal MessageNamespace As String, ByRef AuthSetting As DataObjectV40.Device.UserAuth.CAuthSetting) As Boolean
+              ByVal MessageNamespace As String, ByRef AuthSetting As MFP.Device.UserAuth.CAuthSetting) As Boolean
 
             Dim IneditingAuthServerNode As XmlNode
             Dim i As Integer
@@ -100,13 +112,13 @@ Namespace Utility
 
             If Not (obj Is Nothing) Then
                 AuthSetting = DirectCast(obj, CAuthSetting)
-                AuthSetting.EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                AuthSetting.EditFlag = MFP.Device.Common.CEnumDefine.EEditFlag.Registered
 
                 ' Only entries with IsEntryInfo True are marked Set. The others keep the flag
                 ' deserialization gave them.
                 For i = 0 To AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Count - 1
                     If AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i).IsEntryInfo = True Then
-                        AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                        AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i).EditFlag = MFP.Device.Common.CEnumDefine.EEditFlag.Registered
                     End If
                 Next
 
@@ -282,7 +294,7 @@ Namespace Utility
 
         End Function
         Public Shared Function SetFileListStamp(ByVal xmlMessage As String, _
-               ByVal MessageNamespace As String, ByRef FileListStamp As DataObjectV40.Device.AdminSetting.Permanent.CFileListStamp) As Boolean
+               ByVal MessageNamespace As String, ByRef FileListStamp As MFP.Device.AdminSetting.Permanent.CFileListStamp) As Boolean
 
             Dim xmlStampNode As XmlNode
             Dim xmlStampNodeList As XmlNodeList
@@ -427,12 +439,12 @@ Namespace Utility
         End Function
 
         Public Shared Function SetHeaderFooterInf(ByVal xmlMessage As String, _
-               ByVal MessageNamespace As String, ByRef HeaderFooterInf As DataObjectV40.Device.AdminSetting.Permanent.CHeaderFooterInf) As Boolean
+               ByVal MessageNamespace As String, ByRef HeaderFooterInf As MFP.Device.AdminSetting.Permanent.CHeaderFooterInf) As Boolean
 
             Dim xmlStampNode As XmlNode
             Dim xmlStampNodeList As XmlNodeList
             Dim xmlDoc As XmlDocument = New XmlDocument()
-            Dim element As DataObjectV40.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp
+            Dim element As MFP.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp
             Dim Index As Integer = 0
             Dim xmlNsMgr As XmlNamespaceManager
 
@@ -453,14 +465,14 @@ Namespace Utility
                     ' element outside HeaderFooterStampList comes before it.
                     xmlStampNode = xmlStampNode.SelectNodes("//HeaderFooterStamp").Item(Index)
 
-                    element = New DataObjectV40.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp
+                    element = New MFP.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp
 
-                    Dim SerialzedObject As New XmlSerializer(GetType(DataObjectV40.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp))
+                    Dim SerialzedObject As New XmlSerializer(GetType(MFP.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp))
                     Dim obj As Object
                     obj = SerialzedObject.Deserialize(New StringReader(xmlStampNode.OuterXml))
 
                     If Not (obj Is Nothing) Then
-                        element = DirectCast(obj, DataObjectV40.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp)
+                        element = DirectCast(obj, MFP.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp)
                     Else
                         Return False
                     End If
@@ -476,7 +488,7 @@ Namespace Utility
 
         End Function
         Public Shared Function SetNetworkFax(ByVal xmlMessage As String, _
-         ByVal MessageNamespace As String, ByRef networkFax As DataObjectV40.Device.AdminSetting.Permanent.CNetworkFaxPermanentInf) As Boolean
+         ByVal MessageNamespace As String, ByRef networkFax As MFP.Device.AdminSetting.Permanent.CNetworkFaxPermanentInf) As Boolean
 
             Dim xmlNetworkFaxNode As XmlNode
             Dim xmlDoc As New System.Xml.XmlDocument

@@ -4,10 +4,18 @@ Imports System.IO
 Imports System.Drawing
 Imports System.Security.Cryptography
 Imports ICSharpCode.SharpZipLib.Zip
+
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.UserAuth
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV401
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth
-
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV40
+#End If
 Namespace Utility
 Partial Public Class CMessageUtility
 
@@ -22,7 +30,7 @@ Partial Public Class CMessageUtility
     ''' <remarks></remarks>
     Public Shared Function SetUserList(ByVal xmlMessage As String _
                                     , ByVal MessageNamespace As String _
-                                    , ByRef UserInfoCollection As DataObjectV40.Device.UserAuth.CUserInfoCollection) As Integer
+                                    , ByRef UserInfoCollection As MFP.Device.UserAuth.CUserInfoCollection) As Integer
 
         ' LoadXml sits outside the Try, so malformed XML throws to the caller even when the
         ' collection is Nothing. Setting XmlResolver to Nothing stops external DTDs or entities
@@ -46,7 +54,7 @@ Partial Public Class CMessageUtility
 
             '取得した件数分ループして設定処理を行う
             For Each node In nodeUserAuthSetting
-                Dim u As New DataObjectV40.Device.UserAuth.CUserInfo
+                Dim u As New MFP.Device.UserAuth.CUserInfo
 
                 SetUserInfo(node.OuterXml, MessageNamespace, u)
                 ' A copy is added, so each collection entry is separate from the loop variable.
@@ -76,7 +84,7 @@ Partial Public Class CMessageUtility
                                     , ByVal _CardType As String _
                                     , ByVal xmlMessage As String _
                                     , ByVal MessageNamespace As String _
-                                    , ByRef UserInfoCollection As DataObjectV40.Device.UserAuth.CUserInfoCollection) As Integer
+                                    , ByRef UserInfoCollection As MFP.Device.UserAuth.CUserInfoCollection) As Integer
 
         Dim authdatastr As String
         Dim byteCnt As Integer
@@ -146,7 +154,7 @@ Partial Public Class CMessageUtility
                 ReDim Preserve archbuf(byteCnt - 1)
                 authdatastr = byteArrayToHexString(archbuf)
 
-                Dim u As DataObjectV40.Device.UserAuth.CUserInfo
+                Dim u As MFP.Device.UserAuth.CUserInfo
                 ' Existing entries are matched by numeric AuthNo and updated in place; this method
                 ' adds nothing to the collection. A non-numeric AuthNo throws, which lands in the
                 ' Catch and returns 0, and entries updated before it keep their new values.
@@ -176,7 +184,7 @@ Partial Public Class CMessageUtility
     ''' <remarks></remarks>
     Public Shared Function SetPublicUser(ByVal xmlMessage As String _
                                     , ByVal MessageNamespace As String _
-                                    , ByRef outAuthSetting As DataObjectV40.Device.UserAuth.CAuthSetting) As Boolean
+                                    , ByRef outAuthSetting As MFP.Device.UserAuth.CAuthSetting) As Boolean
 
         Dim doc As New System.Xml.XmlDocument
         doc.XmlResolver = Nothing
@@ -194,7 +202,7 @@ Partial Public Class CMessageUtility
             ' Only the first AuthUserSetting in the reply is used. If there is none, node is
             ' Nothing, OuterXml throws and False is returned.
             node = doc.SelectSingleNode("//AuthUserSetting")
-            Dim User As New DataObjectV40.Device.UserAuth.CUserInfo
+            Dim User As New MFP.Device.UserAuth.CUserInfo
             SetUserInfo(node.OuterXml, MessageNamespace, User)
             ' Only the AuthUserSetting part of the parsed user is kept as the public-user setting.
             outAuthSetting.PublicUserSetting = User.AuthUserSetting.Copy
@@ -217,7 +225,7 @@ Partial Public Class CMessageUtility
     Public Shared Function SetAuthData(ByVal xmlMessage As String _
                                     , ByVal MessageNamespace As String _
                                     , ByRef fileName As String _
-                                    , ByVal userInfo As DataObjectV40.Device.UserAuth.CUserInfo) As Integer
+                                    , ByVal userInfo As MFP.Device.UserAuth.CUserInfo) As Integer
 
         Dim doc As New System.Xml.XmlDocument
         doc.XmlResolver = Nothing
@@ -241,21 +249,21 @@ Partial Public Class CMessageUtility
 
         '認証データ種別に応じてファイルサイズが決定している
         Select Case userInfo.UserAuthData.AuthDataType
-            Case DataObjectV40.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Biometric
+            Case MFP.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Biometric
                 size = 376
-            Case DataObjectV40.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica
+            Case MFP.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica
                 size = 8
-            Case DataObjectV40.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare
+            Case MFP.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare
                 size = 4
-            Case DataObjectV40.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral
+            Case MFP.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral
                 size = 272
-            Case DataObjectV40.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus
+            Case MFP.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus
                 size = 272
-            Case DataObjectV40.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Ssfc
+            Case MFP.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Ssfc
                 size = 272
-            Case DataObjectV40.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LegicPid
+            Case MFP.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LegicPid
                 size = 16
-            Case DataObjectV40.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifarePid
+            Case MFP.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifarePid
                 size = 16
         End Select
 
@@ -274,21 +282,21 @@ Partial Public Class CMessageUtility
             ' The same hex text is also copied into the field specific to the data type, so the
             ' generic and per-type values match after a read.
             Select Case userInfo.UserAuthData.AuthDataType
-                Case DataObjectV40.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Biometric
+                Case MFP.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Biometric
                     userInfo.UserAuthData.AuthDataBio = userInfo.UserAuthData.AuthData
-                Case DataObjectV40.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica
+                Case MFP.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica
                     userInfo.UserAuthData.AuthDataFelica = userInfo.UserAuthData.AuthData
-                Case DataObjectV40.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare
+                Case MFP.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare
                     userInfo.UserAuthData.AuthDataMifare = userInfo.UserAuthData.AuthData
-                Case DataObjectV40.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral
+                Case MFP.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral
                     userInfo.UserAuthData.AuthDataFcfGeneric = userInfo.UserAuthData.AuthData
-                Case DataObjectV40.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus
+                Case MFP.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus
                     userInfo.UserAuthData.AuthDataFcfCampus = userInfo.UserAuthData.AuthData
-                Case DataObjectV40.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Ssfc
+                Case MFP.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Ssfc
                     userInfo.UserAuthData.AuthDataSsfc = userInfo.UserAuthData.AuthData
-                Case DataObjectV40.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LegicPid
+                Case MFP.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LegicPid
                     userInfo.UserAuthData.AuthDataLegicPid = userInfo.UserAuthData.AuthData
-                Case DataObjectV40.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifarePid
+                Case MFP.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifarePid
                     userInfo.UserAuthData.AuthDataMifarePid = userInfo.UserAuthData.AuthData
             End Select
 
@@ -322,7 +330,7 @@ Partial Public Class CMessageUtility
     Public Shared Function SetAbbrSmime(ByVal xmlMessage As String _
                                     , ByVal MessageNamespace As String _
                                     , ByRef fileName As String _
-                                    , ByVal abbr As DataObjectV40.Device.Address.CAbbr) As Integer
+                                    , ByVal abbr As MFP.Device.Address.CAbbr) As Integer
 
         Dim doc As New System.Xml.XmlDocument
         doc.XmlResolver = Nothing
@@ -390,7 +398,7 @@ Partial Public Class CMessageUtility
     Public Shared Function SetAbbrSmime(ByVal xmlMessage As String _
                                     , ByVal MessageNamespace As String _
                                     , ByRef fileName As String _
-                                    , ByVal prg As DataObjectV40.Device.Address.CProgramKey) As Integer
+                                    , ByVal prg As MFP.Device.Address.CProgramKey) As Integer
 
         Dim doc As New System.Xml.XmlDocument
         doc.XmlResolver = Nothing
@@ -450,7 +458,7 @@ Partial Public Class CMessageUtility
     Public Shared Function SetAbbrPhoto(ByVal xmlMessage As String _
                                     , ByVal MessageNamespace As String _
                                     , ByRef fileName As String _
-                                    , ByVal abbr As DataObjectV40.Device.Address.CAbbr) As Integer
+                                    , ByVal abbr As MFP.Device.Address.CAbbr) As Integer
 
         Dim doc As New System.Xml.XmlDocument
         doc.XmlResolver = Nothing
@@ -506,7 +514,7 @@ Partial Public Class CMessageUtility
     Public Shared Function SetProgramKeySmime(ByVal xmlMessage As String _
                                     , ByVal MessageNamespace As String _
                                     , ByRef fileName As String _
-                                    , ByVal programKey As DataObjectV40.Device.Address.CProgramKey) As Integer
+                                    , ByVal programKey As MFP.Device.Address.CProgramKey) As Integer
 
         Dim doc As New System.Xml.XmlDocument
         doc.XmlResolver = Nothing
@@ -662,7 +670,7 @@ Partial Public Class CMessageUtility
         ByVal OapMinor As String,
         ByVal inProductName As String,
         ByVal fileName As String,
-        ByVal oTrackInfoCollection As DataObjectV40.Device.UserAuth.CTrackInfoCollection) As Boolean
+        ByVal oTrackInfoCollection As MFP.Device.UserAuth.CTrackInfoCollection) As Boolean
 
 
         Dim fh As PackageData.FileHeader

@@ -3,11 +3,18 @@ Imports System.Xml.Serialization
 Imports System.IO
 Imports System.Collections.Specialized
 Imports DRADEVIO.bt.psa.v4.Data
+
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting.DetailInfo
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.UserAuth
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.UserAuth.Parameter
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.DetailInfo
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.Parameter
-
+#End If
 Namespace Utility
     Partial Public Class CMessageUtility
         ''' <summary>

@@ -1,8 +1,12 @@
-' Shared by the v4 SdkLibs: SdkLibV322 (107) and SdkLibV40 compile this file too, with SDKLIBV322 or SDKLIBV40 defined.
+' Shared by the v4 SdkLibs: SdkLibV322 (107) SdkLibV40 and SdkLibV401 compile this file too, with SDKLIBV322, SDKLIBV40 or SDKLIBV401 defined.
 #If SDKLIBV322 Then
 Namespace SdkLibV322.Gui
 #ElseIf SDKLIBV40 Then
 Namespace SdkLibV40.Gui
+#ElseIf SDKLIBV401 Then
+Namespace SdkLibV401.Gui
+#ElseIf SDKLIBV401 Then
+Namespace SdkLibV401.Gui
 #Else
 Namespace SdkLibV34.Gui
 #End If

@@ -33,6 +33,7 @@ Namespace UserAuth.Parameter
         Private myActiveDirectoryDomainInfoList As CActiveDirectoryDomainInfoList
         Private myDefaultServer As String
         Private myActiveDirectoryTicket As CActiveDirectoryTicket
+        Private myAuthenticationServerInfoList As CAuthenticationServerInfoList
         Private mySearchAttributeAuthPermission As String
         Private myDefaultServerModifyFlag As Boolean
 
@@ -126,6 +127,15 @@ Namespace UserAuth.Parameter
             End Set
         End Property
 
+        Public Property AuthenticationServerInfoList() As CAuthenticationServerInfoList
+            Get
+                Return myAuthenticationServerInfoList
+            End Get
+            Set(ByVal value As CAuthenticationServerInfoList)
+                myAuthenticationServerInfoList = value
+            End Set
+        End Property
+
         Public Property ActiveDirectoryTicket() As CActiveDirectoryTicket
             Get
                 Return myActiveDirectoryTicket
@@ -169,6 +179,7 @@ Namespace UserAuth.Parameter
             myActiveDirectoryDomainInfoList = New CActiveDirectoryDomainInfoList
             myDefaultServer = "1"
             myActiveDirectoryTicket = New CActiveDirectoryTicket
+            myAuthenticationServerInfoList = New CAuthenticationServerInfoList
             mySearchAttributeAuthPermission = COMMON_OFF
         End Sub
 
@@ -191,6 +202,7 @@ Namespace UserAuth.Parameter
                 .ActiveDirectoryDomainInfoList = Me.ActiveDirectoryDomainInfoList.Copy
                 .DefaultServer = Me.DefaultServer
                 .ActiveDirectoryTicket = Me.ActiveDirectoryTicket.Copy
+                .AuthenticationServerInfoList = Me.AuthenticationServerInfoList.Copy()
                 .SearchAttributeAuthPermission = Me.SearchAttributeAuthPermission
             End With
             Return myClone

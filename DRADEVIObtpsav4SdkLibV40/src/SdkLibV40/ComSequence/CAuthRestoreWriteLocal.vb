@@ -1,8 +1,17 @@
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Common.FunctionalInterface
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV401
+Namespace SdkLibV401.ComSequence
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Common
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Common.FunctionalInterface
-Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV40
 Namespace SdkLibV40.ComSequence
+#End If
 Public Class CAuthRestoreWriteLocal
     Inherits CSdkSequence
     Implements IComExecutable
@@ -19,7 +28,7 @@ Public Class CAuthRestoreWriteLocal
 #End Region
 
 #Region "Constructor"
-    Public Sub New(ByVal _TargetDevice As DataObjectV40.CDevice, _
+    Public Sub New(ByVal _TargetDevice As MFP.CDevice, _
                    ByVal _LogFolder As String, _
                    ByVal _DataFolder As String, _
                    ByVal _CryptoKey As String, _
@@ -196,8 +205,8 @@ Public Class CAuthRestoreWriteLocal
             With Me.m_targetDevice.DeviceData.Authentication
 
                 ' ユーザログインカウンタの初期化
-                Dim UC As New DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CUserInfoCollection
-                For Each U As DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CUserInfo In .UserCollection
+                Dim UC As New MFP.Device.UserAuth.CUserInfoCollection
+                For Each U As MFP.Device.UserAuth.CUserInfo In .UserCollection
                     U.ExecuteCounterClear = CStr(True)
                     UC.Add(U)
                 Next
@@ -208,8 +217,8 @@ Public Class CAuthRestoreWriteLocal
                 End If
 
                 ' ペリフェラル情報の初期化
-                Dim TC As New DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CTrackInfoCollection
-                For Each T As DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CTrackInfo In .TrackCollection
+                Dim TC As New MFP.Device.UserAuth.CTrackInfoCollection
+                For Each T As MFP.Device.UserAuth.CTrackInfo In .TrackCollection
                     T.ExecuteCounterClear = CStr(True)
                     TC.Add(T)
                 Next
@@ -230,16 +239,16 @@ Public Class CAuthRestoreWriteLocal
         ' シンプル認証とそれ以外をスイッチ
         Select Case Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
             ' No simple sign-in mode keeps both user and track entries.
-            Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
+            Case MFP.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
 
-            Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth, _
-                 DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
+            Case MFP.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth, _
+                 MFP.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
 
                 ' ユーザの登録を消す
                 Me.m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
 
             ' Local IC card mode keeps the user entries and drops only the card tracks.
-            Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
+            Case MFP.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
 
                 ' トラックの登録を消す
                 Me.m_targetDevice.DeviceDataB02.Authentication.TrackCollection.Clear()

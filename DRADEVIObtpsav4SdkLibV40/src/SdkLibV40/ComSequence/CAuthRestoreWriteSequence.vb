@@ -2,21 +2,33 @@ Imports System.IO
 Imports System.Threading
 Imports System.Windows.Forms
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
+
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.BackupV401
+Imports DRADEVIO.bt.psa.v4.SdkLibV401
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Gui.Utility
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Logger
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Converter
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV401
+Namespace SdkLibV401.ComSequence
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Imports DRADEVIO.bt.psa.v4.BackupV40
 Imports DRADEVIO.bt.psa.v4.SdkLibV40
 Imports DRADEVIO.bt.psa.v4.SdkLibV40.Gui.Utility
 Imports DRADEVIO.bt.psa.v4.SdkLibV40.Logger
 Imports DRADEVIO.bt.psa.v4.SdkLibV40.Converter
-
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV40
 Namespace SdkLibV40.ComSequence
+#End If
 
     Public Class CAuthRestoreWriteSequence
         Inherits CSdkSequence
         Implements IComExecutable
 
-        Private m_ResultDevice As DataObjectV40.CDevice
-        Private m_NoAuthDevice As DataObjectV40.CDevice
+        Private m_ResultDevice As MFP.CDevice
+        Private m_NoAuthDevice As MFP.CDevice
         Private m_CryptoKey As String = ""
         Private m_CanRestoreAuthCounter As Boolean = False
         Private m_CanRestoreReferLicence As Boolean = False
@@ -52,7 +64,7 @@ Namespace SdkLibV40.ComSequence
             End Set
         End Property
 
-        Public Sub New(ByVal _TargetDevice As DataObjectV40.CDevice, _
+        Public Sub New(ByVal _TargetDevice As MFP.CDevice, _
                         ByVal _LogFolder As String, _
                         ByVal _DataFolder As String, _
                         ByVal _CryptoKey As String, ByVal _CanRestoreAuthCounter As Boolean, ByVal _CanRestoreReferLicence As Boolean)
@@ -67,11 +79,11 @@ Namespace SdkLibV40.ComSequence
         ''' Device returns the result copy built in Execute, not the target passed to New. It is
         ''' Nothing until Execute runs unless set here.
         ''' </summary>
-        Public Property Device() As DataObjectV40.CDevice Implements IComExecutable.Device
+        Public Property Device() As MFP.CDevice Implements IComExecutable.Device
             Get
                 Return Me.m_ResultDevice
             End Get
-            Set(ByVal Value As DataObjectV40.CDevice)
+            Set(ByVal Value As MFP.CDevice)
                 Me.m_ResultDevice = Value
             End Set
         End Property
@@ -102,11 +114,11 @@ Namespace SdkLibV40.ComSequence
             ' user or track. An empty collection leaves the original one in place.
             If Me.m_CanRestoreAuthCounter = False Then
                 ' AuthCounterを初期化
-                Dim auth As DataObjectV40.Device.CAuthentication = Me.m_targetDevice.DeviceData.Authentication
-                Dim userCollection As New DataObjectV40.Device.UserAuth.CUserInfoCollection
+                Dim auth As MFP.Device.CAuthentication = Me.m_targetDevice.DeviceData.Authentication
+                Dim userCollection As New MFP.Device.UserAuth.CUserInfoCollection
                 Dim userNo As String
                 Dim userType As String
-                For Each user As DataObjectV40.Device.UserAuth.CUserInfo In auth.UserCollection
+                For Each user As MFP.Device.UserAuth.CUserInfo In auth.UserCollection
                     userNo = user.AuthCounter.AuthNo
                     userType = user.AuthCounter.UserType
                     user.AuthCounter.SetDefault()
@@ -119,10 +131,10 @@ Namespace SdkLibV40.ComSequence
                 End If
 
                 'トラック情報初期化
-                Dim trackCollection As New DataObjectV40.Device.UserAuth.CTrackInfoCollection
+                Dim trackCollection As New MFP.Device.UserAuth.CTrackInfoCollection
                 Dim TrackID As String
                 Dim TrackType As String
-                For Each track As DataObjectV40.Device.UserAuth.CTrackInfo In auth.TrackCollection
+                For Each track As MFP.Device.UserAuth.CTrackInfo In auth.TrackCollection
                     TrackID = track.TrackCounter.TrackID
                     TrackType = track.TrackCounter.TrackType
                     track.TrackCounter.SetDefault()
@@ -507,7 +519,7 @@ Namespace SdkLibV40.ComSequence
                 'パブリックユーザーの場合
                 If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.AuthMode.IsPublicUser Then
                     'パブリックユーザーの生成
-                    Dim regUserData As DataObjectV40.Device.UserAuth.CUserInfo = CAuthDataUtility.CreateRegistPublicUserSetting(Me.m_targetDevice)
+                    Dim regUserData As MFP.Device.UserAuth.CUserInfo = CAuthDataUtility.CreateRegistPublicUserSetting(Me.m_targetDevice)
                     ' A failure to write the public user is reported as an auth setting error.
                     resultBackup = Me.WritePublicUser(regUserData)
                     If resultBackup = False Then
@@ -619,7 +631,7 @@ Namespace SdkLibV40.ComSequence
         ''' <param name="oUserBoxList"></param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function ChangeBoxTypeToPublic(ByVal oUserBoxList As DataObjectV40.Device.Box.CUserBoxList) As Boolean
+        Public Function ChangeBoxTypeToPublic(ByVal oUserBoxList As MFP.Device.Box.CUserBoxList) As Boolean
             Dim ReturnValue As Boolean
             Dim HttpRtyCount As Integer = 0
             Dim HttpRtyWait As Integer = 1000
@@ -629,7 +641,7 @@ Namespace SdkLibV40.ComSequence
                 Dim request As String
                 Dim response As String
                 Dim trackid As String
-                Dim _BoxInfo As DataObjectV40.Device.Box.CBoxInfo
+                Dim _BoxInfo As MFP.Device.Box.CBoxInfo
                 For i As Integer = 0 To oUserBoxList.Count - 1           'v4.0カウンタ対応
                     _BoxInfo = oUserBoxList.Item(i)
 

@@ -7,11 +7,16 @@ Option Explicit On
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 
-Imports DRADEVIO.bt.psa.v4.DataObjectV40
 
 #End Region
 
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Namespace SdkLibV401.ComSequence
+#Else
+Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Namespace SdkLibV40.ComSequence
+#End If
     ''' <summary>デバイスの管理者権限確認クラス</summary>
     ''' <remarks></remarks>
     Public Class CConfirmAdminSequence

@@ -1,15 +1,21 @@
 Imports System
 Imports System.Collections.Specialized
 Imports System.Threading
-Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
-Imports DRADEVIO.bt.psa.v4.SdkLibV40.Converter
 Imports System.Windows.Forms
 
 
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Converter
+Namespace SdkLibV401.ComSequence
+#Else
+Imports DRADEVIO.bt.psa.v4.DataObjectV40
+Imports DRADEVIO.bt.psa.v4.SdkLibV40.Converter
 Namespace SdkLibV40.ComSequence
+#End If
 
 #Region " Class CDetailInfoLoadSequence "
     ''' <summary> 機器情報取得処理クラス </summary>

@@ -1,6 +1,23 @@
 Option Explicit On
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine
+Imports DRADEVIO.bt.psa.v4.Utility
+
+Imports System.Timers
+
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Converter
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Gui.Utility
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.UserAuth
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Box
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV401
+Namespace SdkLibV401.ComSequence
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common
 Imports DRADEVIO.bt.psa.v4.SdkLibV40.Converter
@@ -10,11 +27,9 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Box
-Imports DRADEVIO.bt.psa.v4.Utility
-
-Imports System.Timers
-
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV40
 Namespace SdkLibV40.ComSequence
+#End If
 
 ''' <summary>
 ''' Writes the edited device data back to the device in one session: connect, log in, lock, check
@@ -34,7 +49,7 @@ Public Class CDetailInfoWriteSequence
 
 #Region " メンバー変数定義 "
     ' 担当用デバイス情報
-    Private m_ResultDevice As DRADEVIO.bt.psa.v4.DataObjectV40.CDevice
+    Private m_ResultDevice As MFP.CDevice
 
     Private m_CryptoKey As String
 
@@ -47,7 +62,7 @@ Public Class CDetailInfoWriteSequence
 
 #Region " コンストラクタ定義 "
 
-    Public Sub New(ByVal _TargetDevice As DRADEVIO.bt.psa.v4.DataObjectV40.CDevice, ByVal _LogFolder As String, ByVal _DataFolder As String, _
+    Public Sub New(ByVal _TargetDevice As MFP.CDevice, ByVal _LogFolder As String, ByVal _DataFolder As String, _
                    ByVal _CryptoKey As String, ByVal _CreateUserBoxAuto As Boolean)
         MyBase.New(_LogFolder, _DataFolder)
         m_CryptoKey = _CryptoKey
@@ -116,7 +131,7 @@ Public Class CDetailInfoWriteSequence
     ''' with LastError naming the failed step. The Finally block always unlocks a held lock, logs
     ''' out and closes the logger.
     ''' </summary>
-    Public Function WriteDeviceInfo(ByVal _Device As DataObjectV40.CDevice, _
+    Public Function WriteDeviceInfo(ByVal _Device As MFP.CDevice, _
                                   ByVal m_DeviceManagementInfo As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo) As Boolean
         m_targetDevice = _Device
         ' These snapshots are taken before any device call and serve as the before and after data
@@ -350,11 +365,11 @@ Public Class CDetailInfoWriteSequence
 
     End Function
 
-    Public Property Device() As DRADEVIO.bt.psa.v4.DataObjectV40.CDevice Implements IComExecutable.Device
+    Public Property Device() As MFP.CDevice Implements IComExecutable.Device
         Get
             Return m_ResultDevice
         End Get
-        Set(value As DRADEVIO.bt.psa.v4.DataObjectV40.CDevice)
+        Set(value As MFP.CDevice)
             m_ResultDevice = value
         End Set
     End Property

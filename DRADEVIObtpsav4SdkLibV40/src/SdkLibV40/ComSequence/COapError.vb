@@ -1,4 +1,8 @@
+#If SDKLIBV401 Then
+Namespace SdkLibV401.ComSequence
+#Else
 Namespace SdkLibV40.ComSequence
+#End If
     ''' <summary>
     ''' Error code strings, held as shared fields rather than Const values.
     ''' </summary>

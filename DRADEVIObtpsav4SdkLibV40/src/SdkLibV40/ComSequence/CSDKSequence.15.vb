@@ -8,19 +8,29 @@ Imports DRADEVIO.bt.psa.v2.Plugin
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 Imports DRADEVIO.bt.psa.v4.Common
 
-Imports DRADEVIO.bt.psa.v4.DataObjectV40
-Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device
-Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting
-Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Device
-Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent
-Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.Parameter
 
 Imports DRADEVIO.bt.psa.v4.Data
 Imports DRADEVIO.bt.psa.v4.Utility
 
 Imports DRADEVIO.bt.psa.v4.DataConvertV4
 
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Device
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting.Permanent
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting.Permanent.Parameter
+Namespace SdkLibV401.ComSequence
+#Else
+Imports DRADEVIO.bt.psa.v4.DataObjectV40
+Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device
+Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting
+Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Device
+Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent
+Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.Parameter
 Namespace SdkLibV40.ComSequence
+#End If
     Partial Public MustInherit Class CSdkSequence
 
 #Region " Method Getデータ取得処理 "

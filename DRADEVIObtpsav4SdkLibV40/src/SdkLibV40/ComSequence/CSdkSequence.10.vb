@@ -6,6 +6,21 @@ Imports DRADEVIO.OpenAPISDK.BaseLayer.DataModels
 Imports DRADEVIO.bt.psa.v4.Data
 Imports DRADEVIO.bt.psa.v4.Data.Constant
 Imports DRADEVIO.bt.psa.v4.DataConvertLibV3
+Imports DRADEVIO.bt.psa.v4.Utility
+Imports DRADEVIO.bt.psa.v4.Utility.Message
+Imports DRADEVIO.OpenAPISDK.BaseLayer
+
+
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.UserAuth
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Exceptions
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Logger
+Namespace SdkLibV401.ComSequence
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address
@@ -13,12 +28,8 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Exceptions
 Imports DRADEVIO.bt.psa.v4.SdkLibV40.Logger
-Imports DRADEVIO.bt.psa.v4.Utility
-Imports DRADEVIO.bt.psa.v4.Utility.Message
-Imports DRADEVIO.OpenAPISDK.BaseLayer
-
-
 Namespace SdkLibV40.ComSequence
+#End If
     Partial Public MustInherit Class CSdkSequence
 
         ''' <summary>

@@ -2,21 +2,32 @@ Imports System.IO
 Imports System.Threading
 Imports System.Xml.Schema
 
-Imports DRADEVIO.bt.psa.v4.SdkLibV40
 Imports DRADEVIO.bt.psa.v4.Data
-Imports DRADEVIO.bt.psa.v4.DataConvertV40
-Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Imports DRADEVIO.bt.psa.v4.Utility
 Imports DRADEVIO.bt.psa.v4.Utility.Message
 
 Imports DRADEVIO.OpenAPISDK.BaseLayer.AppRequest
 Imports DRADEVIO.OpenAPISDK.BaseLayer.DataModels
+
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV401
+Imports DRADEVIO.bt.psa.v4.DataConvertV401
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Authentication
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address.Parameter
+Namespace SdkLibV401.ComSequence
+#Else
+Imports DRADEVIO.bt.psa.v4.SdkLibV40
+Imports DRADEVIO.bt.psa.v4.DataConvertV40
+Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Authentication
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.Parameter
-
 Namespace SdkLibV40.ComSequence
+#End If
 
 Partial Public MustInherit Class CSdkSequence
 

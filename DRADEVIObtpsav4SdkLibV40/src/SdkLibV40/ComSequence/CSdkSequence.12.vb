@@ -1,13 +1,24 @@
 Imports DRADEVIO.bt.psa.v4.Utility.Message.CAppReqSetPackageData
+Imports DRADEVIO.OpenAPISDK.BaseLayer
+
+
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.UserAuth
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Serivce
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.ComSequence
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV401
+Namespace SdkLibV401.ComSequence
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth
 Imports DRADEVIO.bt.psa.v4.SdkLibV40.Serivce
 Imports DRADEVIO.bt.psa.v4.SdkLibV40.ComSequence
-Imports DRADEVIO.OpenAPISDK.BaseLayer
-
-
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV40
 Namespace SdkLibV40.ComSequence
+#End If
 Partial Public MustInherit Class CSdkSequence
 
   ' --- Class Member Variables --- 
@@ -134,7 +145,7 @@ Partial Public MustInherit Class CSdkSequence
       Dim request As String = Utility.CXmlSerializeUtility.GetSerializedXml(pkg, GetType(Utility.Message.CAppReqSetPackageData), m_MessageNamespace)
       ' The attached package is built from an empty collection. With StartFlag On, this request
       ' carries the start signal rather than entries.
-      Utility.CMessageUtility.MakeGroupAbbrPackageData(m_OapVersion.Major.ToString(), m_OapVersion.Minor.ToString(), m_ProductName, attachFileName, New DataObjectV40.Device.Address.CGroupAbbrCollection())
+      Utility.CMessageUtility.MakeGroupAbbrPackageData(m_OapVersion.Major.ToString(), m_OapVersion.Minor.ToString(), m_ProductName, attachFileName, New MFP.Device.Address.CGroupAbbrCollection())
 
       myLogger.XmlLog("WriteStartByPackage_In", request)
 
@@ -174,7 +185,7 @@ Partial Public MustInherit Class CSdkSequence
   ''' <param name="pgList"></param>
   ''' <returns></returns>
   ''' <remarks>サンプルとしての実装であり、実際のシーケンスでは使用しない</remarks>
-  Public Function RegistProgramKey(ByVal pgList As DataObjectV40.Device.Address.CProgramKeyCollection) As Boolean
+  Public Function RegistProgramKey(ByVal pgList As MFP.Device.Address.CProgramKeyCollection) As Boolean
 
     If isSupportProgramKey() = False Then
       Return True
@@ -187,7 +198,7 @@ Partial Public MustInherit Class CSdkSequence
     Dim timeoutMilliSecond As Integer = 1000
     Dim commandSucceed As Integer = 0
 
-    Dim pg As DataObjectV40.Device.Address.CProgramKey = Nothing
+    Dim pg As MFP.Device.Address.CProgramKey = Nothing
     Try
 
       For i As Integer = 0 To pgList.Count - 1
@@ -261,7 +272,7 @@ Partial Public MustInherit Class CSdkSequence
   ''' </summary>
   ''' <returns></returns>
   ''' <remarks></remarks>
-  Public Function WriteProgramKeyForUpdate(ByVal pgList As DataObjectV40.Device.Address.CProgramKeyCollection) As Boolean
+  Public Function WriteProgramKeyForUpdate(ByVal pgList As MFP.Device.Address.CProgramKeyCollection) As Boolean
 
     If isSupportProgramKey() = False Then
       Return True
@@ -273,7 +284,7 @@ Partial Public MustInherit Class CSdkSequence
     Dim executedErrCount As Integer = 0
     Dim timeoutMilliSecond As Integer = 1000
     Dim commandSucceed As Integer = 0
-    Dim pg As DataObjectV40.Device.Address.CProgramKey = Nothing
+    Dim pg As MFP.Device.Address.CProgramKey = Nothing
     Try
 
       '-------------------
@@ -517,7 +528,7 @@ Partial Public MustInherit Class CSdkSequence
       'TSIデータ取得のシーケンスでBoxID指定のユーザボックスは、Abbr内の数字列をBoxIDで置き換えてから設定に反映している。
 
       '自局 短縮宛先データのユーザボックスをすべてさがす。
-      Dim abbr As DataObjectV40.Device.Address.CAbbr
+      Dim abbr As MFP.Device.Address.CAbbr
       For i As Integer = 0 To m_targetDevice.DeviceData.Address.AbbrCollection.Count - 1
         abbr = m_targetDevice.DeviceData.Address.AbbrCollection.Item(i)
         'ユーザーボックス指定がないければ次へ
@@ -601,15 +612,15 @@ Partial Public MustInherit Class CSdkSequence
       '登録予定なものをチェックする
 
       '1. TSIが登録された短縮宛先にチェックをつける
-      Dim tsi As DataObjectV40.Device.AdminSetting.Permanent.CTsi = m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Tsi
+      Dim tsi As MFP.Device.AdminSetting.Permanent.CTsi = m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Tsi
 
 
       '2. ファクス転送機能が登録された短縮宛先にチェックをつける
-      Dim forwarding As DataObjectV40.Device.AdminSetting.Permanent.Parameter.CForwarding = m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Fax.Forwarding
+      Dim forwarding As MFP.Device.AdminSetting.Permanent.Parameter.CForwarding = m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Fax.Forwarding
 
 
       '主に短縮宛先の更新目的だけど、起こっている動作的にこのメソッドにした
-      Dim abbr As DataObjectV40.Device.Address.CAbbr
+      Dim abbr As MFP.Device.Address.CAbbr
       ' This walks DeviceDataB02.Address, not the DeviceData.Address collection used for box
       ' creation. Flags are only ever set to True here, so a flag set earlier is never cleared.
       For Each abbr In m_targetDevice.DeviceDataB02.Address.AbbrCollection

@@ -4,16 +4,23 @@ Imports System.Collections.Specialized
 
 Imports DRADEVIO.OpenAPISDK.BaseLayer
 Imports DRADEVIO.bt.psa.v4.Data
-Imports DRADEVIO.bt.psa.v4.SdkLibV40.Logger
 Imports DRADEVIO.bt.psa.v4.Xslt
 Imports DRADEVIO.bt.psa.v4.Resource
 Imports DRADEVIO.bt.psa.v4.Utility
 Imports DRADEVIO.bt.psa.v4.DPInterface
-Imports DRADEVIO.bt.psa.v4.DataObjectV40
-Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device
 Imports DRADEVIO.bt.psa.v4.PluginClass
 
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Logger
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device
+Namespace SdkLibV401.ComSequence
+#Else
+Imports DRADEVIO.bt.psa.v4.SdkLibV40.Logger
+Imports DRADEVIO.bt.psa.v4.DataObjectV40
+Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device
 Namespace SdkLibV40.ComSequence
+#End If
     Partial Public MustInherit Class CSdkSequence
 
 #Region "メンバ"

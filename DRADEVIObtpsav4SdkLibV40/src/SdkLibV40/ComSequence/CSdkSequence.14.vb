@@ -2,10 +2,16 @@ Imports System.Collections.Specialized
 Imports DRADEVIO.bt.psa.v4.Utility
 Imports DRADEVIO.bt.psa.v4.Utility.CMessageUtility
 Imports DRADEVIO.bt.psa.v4.Data
+
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Logger
+Namespace SdkLibV401.ComSequence
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Imports DRADEVIO.bt.psa.v4.SdkLibV40.Logger
-
 Namespace SdkLibV40.ComSequence
+#End If
 
 Partial Public MustInherit Class CSdkSequence
 

@@ -9,6 +9,24 @@ Imports DRADEVIO.OpenAPISDK.BaseLayer.Utility
 Imports DRADEVIO.OpenAPISDK.BaseLayer.AppRequest
 Imports DRADEVIO.OpenAPISDK.BaseLayer.AppResult
 Imports DRADEVIO.bt.psa.v4.Data.SDK
+Imports DRADEVIO.bt.psa.v4.Utility
+
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting.Permanent
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting.DetailInfo
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Box
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.UserAuth
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Power
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting
+Imports DRADEVIO.bt.psa.v4.DataConvertV401
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting.Permanent.Scanner
+Imports DRADEVIO.bt.psa.v4.OpenApiClientV40
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Common.Message
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Logger
+Imports DRADEVIO.bt.psa.v4.OpenApiClientV40.Logger
+Namespace SdkLibV401.ComSequence
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.DetailInfo
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Box
@@ -22,9 +40,8 @@ Imports DRADEVIO.bt.psa.v4.OpenApiClientV40
 Imports DRADEVIO.bt.psa.v4.SdkLibV40.Common.Message
 Imports DRADEVIO.bt.psa.v4.SdkLibV40.Logger
 Imports DRADEVIO.bt.psa.v4.OpenApiClientV40.Logger
-Imports DRADEVIO.bt.psa.v4.Utility
-
 Namespace SdkLibV40.ComSequence
+#End If
     Partial Public MustInherit Class CSdkSequence
 
 #Region " 共通データ定義 "

@@ -1,10 +1,17 @@
 Imports System.Runtime.InteropServices.Marshal
 
-Imports DRADEVIO.bt.psa.v4.SdkLibV40.ComSequence
 Imports DRADEVIO.bt.psa.v4.SdkBaseLibrary
 Imports DRADEVIO.bt.psa.v4.Data
 
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.ComSequence
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV401
+Namespace SdkLibV401.ComSequence
+#Else
+Imports DRADEVIO.bt.psa.v4.SdkLibV40.ComSequence
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV40
 Namespace SdkLibV40.ComSequence
+#End If
 Partial Public MustInherit Class CSdkSequence
 
 #Region "Constant and Type"
@@ -151,8 +158,8 @@ Partial Public MustInherit Class CSdkSequence
 
         ' m_BeforeDeviceData and m_AfterDeviceData must both be populated first, or this throws
         ' NullReferenceException. The same holds for every isModified function below.
-        Dim _before As DataObjectV40.Device.AdminSetting.Permanent.CPower = m_BeforeDeviceData.DeviceAdminSetting.PermanentSetting.Power
-        Dim _after As DataObjectV40.Device.AdminSetting.Permanent.CPower = m_AfterDeviceData.DeviceAdminSetting.PermanentSetting.Power
+        Dim _before As MFP.Device.AdminSetting.Permanent.CPower = m_BeforeDeviceData.DeviceAdminSetting.PermanentSetting.Power
+        Dim _after As MFP.Device.AdminSetting.Permanent.CPower = m_AfterDeviceData.DeviceAdminSetting.PermanentSetting.Power
 
         ' The result depends entirely on the Equals of CPower. Without a value-based override, two
         ' distinct instances always count as modified.
@@ -166,8 +173,8 @@ Partial Public MustInherit Class CSdkSequence
     ''' <returns>true:変更有り / false:変更無し</returns>
     Protected Function isModifiedScanSetting() As Boolean
 
-        Dim _before As DataObjectV40.Device.AdminSetting.Permanent.CScan = m_BeforeDeviceData.DeviceAdminSetting.PermanentSetting.Scan
-        Dim _after As DataObjectV40.Device.AdminSetting.Permanent.CScan = m_AfterDeviceData.DeviceAdminSetting.PermanentSetting.Scan
+        Dim _before As MFP.Device.AdminSetting.Permanent.CScan = m_BeforeDeviceData.DeviceAdminSetting.PermanentSetting.Scan
+        Dim _after As MFP.Device.AdminSetting.Permanent.CScan = m_AfterDeviceData.DeviceAdminSetting.PermanentSetting.Scan
 
         Return Not _before.Equals(_after)
 
@@ -179,8 +186,8 @@ Partial Public MustInherit Class CSdkSequence
     ''' <returns>true:変更有り / false:変更無し</returns>
     Protected Function isModifiedWeeklyTimerSetting() As Boolean
 
-        Dim _before As DataObjectV40.Device.AdminSetting.Permanent.CWeeklyTimer = m_BeforeDeviceData.DeviceAdminSetting.PermanentSetting.WeeklyTimer
-        Dim _after As DataObjectV40.Device.AdminSetting.Permanent.CWeeklyTimer = m_AfterDeviceData.DeviceAdminSetting.PermanentSetting.WeeklyTimer
+        Dim _before As MFP.Device.AdminSetting.Permanent.CWeeklyTimer = m_BeforeDeviceData.DeviceAdminSetting.PermanentSetting.WeeklyTimer
+        Dim _after As MFP.Device.AdminSetting.Permanent.CWeeklyTimer = m_AfterDeviceData.DeviceAdminSetting.PermanentSetting.WeeklyTimer
         Return Not _before.Equals(_after)
 
     End Function
@@ -191,8 +198,8 @@ Partial Public MustInherit Class CSdkSequence
     ''' <returns>true:変更有り / false:変更無し</returns>
     Protected Function isModifiedWorkingDaySetting() As Boolean
 
-        Dim _before As DataObjectV40.Device.AdminSetting.Permanent.CWorkingDaySetting = m_BeforeDeviceData.DeviceAdminSetting.PermanentSetting.WorkingDaySetting
-        Dim _after As DataObjectV40.Device.AdminSetting.Permanent.CWorkingDaySetting = m_AfterDeviceData.DeviceAdminSetting.PermanentSetting.WorkingDaySetting
+        Dim _before As MFP.Device.AdminSetting.Permanent.CWorkingDaySetting = m_BeforeDeviceData.DeviceAdminSetting.PermanentSetting.WorkingDaySetting
+        Dim _after As MFP.Device.AdminSetting.Permanent.CWorkingDaySetting = m_AfterDeviceData.DeviceAdminSetting.PermanentSetting.WorkingDaySetting
         Return Not _before.Equals(_after)
 
     End Function
@@ -203,8 +210,8 @@ Partial Public MustInherit Class CSdkSequence
     ''' <returns>true:変更有り / false:変更無し</returns>
     Protected Function isModifiedReferLicenceSetting() As Boolean
 
-        Dim _before As DataObjectV40.Device.AdminSetting.Permanent.CReferLicenceSetting = m_BeforeDeviceData.DeviceAdminSetting.PermanentSetting.ReferLicenceSetting
-        Dim _after As DataObjectV40.Device.AdminSetting.Permanent.CReferLicenceSetting = m_AfterDeviceData.DeviceAdminSetting.PermanentSetting.ReferLicenceSetting
+        Dim _before As MFP.Device.AdminSetting.Permanent.CReferLicenceSetting = m_BeforeDeviceData.DeviceAdminSetting.PermanentSetting.ReferLicenceSetting
+        Dim _after As MFP.Device.AdminSetting.Permanent.CReferLicenceSetting = m_AfterDeviceData.DeviceAdminSetting.PermanentSetting.ReferLicenceSetting
         Return Not _before.Equals(_after)
 
     End Function
@@ -217,8 +224,8 @@ Partial Public MustInherit Class CSdkSequence
 
         ' Whole-section comparison: a change in any single protocol makes this True. Use the
         ' overload taking ENetworkKind to test one protocol only.
-        Dim _before As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting = m_BeforeDeviceData.DeviceAdminSetting.NetworkSetting
-        Dim _after As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting = m_AfterDeviceData.DeviceAdminSetting.NetworkSetting
+        Dim _before As MFP.Device.AdminSetting.CDeviceNetworkSetting = m_BeforeDeviceData.DeviceAdminSetting.NetworkSetting
+        Dim _after As MFP.Device.AdminSetting.CDeviceNetworkSetting = m_AfterDeviceData.DeviceAdminSetting.NetworkSetting
         Return Not _before.Equals(_after)
 
     End Function
@@ -229,8 +236,8 @@ Partial Public MustInherit Class CSdkSequence
     ''' <returns>true:変更有り / false:変更無し</returns>
     Protected Function isModifiedNetworkSetting(kind As ENetworkKind) As Boolean
 
-        Dim _before As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting = m_BeforeDeviceData.DeviceAdminSetting.NetworkSetting
-        Dim _after As DataObjectV40.Device.AdminSetting.CDeviceNetworkSetting = m_AfterDeviceData.DeviceAdminSetting.NetworkSetting
+        Dim _before As MFP.Device.AdminSetting.CDeviceNetworkSetting = m_BeforeDeviceData.DeviceAdminSetting.NetworkSetting
+        Dim _after As MFP.Device.AdminSetting.CDeviceNetworkSetting = m_AfterDeviceData.DeviceAdminSetting.NetworkSetting
         ' Stays False when kind matches no Case, so an unhandled kind reads as "not modified"
         ' rather than raising an error.
         Dim ret As Boolean
@@ -299,8 +306,8 @@ Partial Public MustInherit Class CSdkSequence
     ''' <returns>true:変更有り / false:変更無し</returns>
     Protected Function isModifiedTsiSetting() As Boolean
 
-        Dim _before As DataObjectV40.Device.AdminSetting.Permanent.CTsi = m_BeforeDeviceData.DeviceAdminSetting.PermanentSetting.Tsi
-        Dim _after As DataObjectV40.Device.AdminSetting.Permanent.CTsi = m_AfterDeviceData.DeviceAdminSetting.PermanentSetting.Tsi
+        Dim _before As MFP.Device.AdminSetting.Permanent.CTsi = m_BeforeDeviceData.DeviceAdminSetting.PermanentSetting.Tsi
+        Dim _after As MFP.Device.AdminSetting.Permanent.CTsi = m_AfterDeviceData.DeviceAdminSetting.PermanentSetting.Tsi
 
         Return Not _before.Equals(_after)
 

@@ -1,15 +1,23 @@
 Imports System.Collections.Specialized
-Imports DRADEVIO.bt.psa.v4.SdkLibV40.Executor
 Imports DRADEVIO.bt.psa.v4.Data
 Imports DRADEVIO.bt.psa.v4.Utility
-Imports DRADEVIO.bt.psa.v4.SdkLibV40.Utility
-Imports DRADEVIO.bt.psa.v4.SdkLibV40.Logger
-Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Imports DRADEVIO.OpenAPISDK.BaseLayer.AppRequest
 Imports DRADEVIO.OpenAPISDK.BaseLayer.ErrorProcess
 Imports System.Text.RegularExpressions
 
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Executor
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Utility
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Logger
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Namespace SdkLibV401.ComSequence
+#Else
+Imports DRADEVIO.bt.psa.v4.SdkLibV40.Executor
+Imports DRADEVIO.bt.psa.v4.SdkLibV40.Utility
+Imports DRADEVIO.bt.psa.v4.SdkLibV40.Logger
+Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Namespace SdkLibV40.ComSequence
+#End If
 Partial Public MustInherit Class CSdkSequence
 
 #Region " デバイス情報 "

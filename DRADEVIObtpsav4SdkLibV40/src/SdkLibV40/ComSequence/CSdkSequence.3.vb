@@ -1,10 +1,27 @@
 Imports DRADEVIO.OpenAPISDK.BaseLayer
 Imports DRADEVIO.OpenAPI
-Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Imports DRADEVIO.bt.psa.v4.Utility
 Imports DRADEVIO.bt.psa.v4.Data
-Imports DRADEVIO.bt.psa.v4.DataConvertV40
 Imports System.IO
+
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.DataConvertV401
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Manager.Job
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Manager
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Manager.Device
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Logger
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Job
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Registration
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Message
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Template
+Namespace SdkLibV401.ComSequence
+#Else
+Imports DRADEVIO.bt.psa.v4.DataObjectV40
+Imports DRADEVIO.bt.psa.v4.DataConvertV40
 Imports DRADEVIO.bt.psa.v4.SdkLibV40.Manager.Job
 Imports DRADEVIO.bt.psa.v4.SdkLibV40.Manager
 Imports DRADEVIO.bt.psa.v4.SdkLibV40.Manager.Device
@@ -16,8 +33,8 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV40.Job
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Registration
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Message
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Template
-
 Namespace SdkLibV40.ComSequence
+#End If
     Partial Public MustInherit Class CSdkSequence
 
 #Region "Members"

@@ -1,11 +1,20 @@
 Imports System.Collections.Generic
 Imports DRADEVIO.OpenAPISDK.BaseLayer
+Imports DRADEVIO.bt.psa.v4.Utility
+
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Logger
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.CommandDevice
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV401
+Namespace SdkLibV401.ComSequence
+#Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV40.Logger
 Imports DRADEVIO.bt.psa.v4.DataObjectV40
-Imports DRADEVIO.bt.psa.v4.Utility
 Imports DRADEVIO.bt.psa.v4.SdkLibV40.CommandDevice
-
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV40
 Namespace SdkLibV40.ComSequence
+#End If
     Partial Public MustInherit Class CSdkSequence
         '/**--------------------------------------------------------*/
         '/**-------------------Variables------------*/
@@ -151,7 +160,7 @@ Namespace SdkLibV40.ComSequence
                                                          "{2}" & _
                                                          "</AppReqSetDevicePermanentSetting>", _
                                                   m_AuthKey, m_LockKey, msgAuthSetting)
-                Dim aServerSetting As bt.psa.v4.DataObjectV40.Device.UserAuth.Parameter.CServerSetting = m_targetDevice.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting
+                Dim aServerSetting As MFP.Device.UserAuth.Parameter.CServerSetting = m_targetDevice.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting
                 ' When the built setting contains an empty ReusableTime element past position 1,
                 ' the ActiveDirectoryTicket element is removed from the request. The match is on
                 ' the exact text "<ReusableTime />", so any other spelling of an empty element,
@@ -244,7 +253,7 @@ Namespace SdkLibV40.ComSequence
             Try
                 ' With AuthDataType NoneUsers, nothing is sent and nothing is logged, and the call
                 ' counts as success. m_Response and m_Fault keep their previous values.
-                If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType = bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None Then
+                If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType = MFP.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None Then
                     Return True
                 End If
                 ' The source is DeviceData, not the DeviceDataB02 tree that
@@ -293,7 +302,7 @@ Namespace SdkLibV40.ComSequence
             Dim StartOffset As Integer = 0 ' 0 start it was offset of ScanSetting message
             Dim recTime As Integer = 1000
             Try
-                Dim authSetting As DataObjectV40.Device.UserAuth.CAuthSetting = m_targetDevice.DeviceData.Authentication.AuthSetting
+                Dim authSetting As MFP.Device.UserAuth.CAuthSetting = m_targetDevice.DeviceData.Authentication.AuthSetting
                 Dim msgAuthSetting As String = CMessageUtility.GetAuthSettingMessage(authSetting, _
                                                                                      m_MessageNamespace)
                 ' In this request RequestItem comes before OperatorInfo, which is the reverse of
@@ -333,13 +342,13 @@ Namespace SdkLibV40.ComSequence
         ''' _Device. The AuthKey, LockKey, namespace, response and fault still belong to this
         ''' sequence's device session.
         ''' </summary>
-        Public Function WriteAuthentication(ByVal _Device As DataObjectV40.CDevice) As Boolean
+        Public Function WriteAuthentication(ByVal _Device As MFP.CDevice) As Boolean
             ' The offset and wait time match the parameterless overload, so both writes are sent
             ' the same way.
             Dim StartOffset As Integer = 0 ' 0 start it was offset of ScanSetting message
             Dim recTime As Integer = 1000
             Try
-                Dim authSetting As DataObjectV40.Device.UserAuth.CAuthSetting = _Device.DeviceData.Authentication.AuthSetting
+                Dim authSetting As MFP.Device.UserAuth.CAuthSetting = _Device.DeviceData.Authentication.AuthSetting
                 Dim msgAuthSetting As String = CMessageUtility.GetAuthSettingMessage(authSetting, _
                                                                                      m_MessageNamespace)
                 Dim requestMsg As String = String.Format("<AppReqSetDevicePermanentSetting>" & _

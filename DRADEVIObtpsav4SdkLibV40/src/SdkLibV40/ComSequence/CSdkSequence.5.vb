@@ -4,6 +4,21 @@ Imports System.Management
 Imports System.Collections.Specialized
 Imports DRADEVIO.OpenAPISDK
 Imports DRADEVIO.OpenAPISDK.BaseLayer
+Imports DRADEVIO.bt.psa.v4.Utility
+Imports DRADEVIO.bt.psa.v4.Data
+Imports Microsoft.VisualBasic.FileIO
+
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Logger
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Fax
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting.Permanent
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.UserSetting
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.UserAuth
+Namespace SdkLibV401.ComSequence
+#Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV40.Logger
 Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device
@@ -12,11 +27,8 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserSetting
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth
-Imports DRADEVIO.bt.psa.v4.Utility
-Imports DRADEVIO.bt.psa.v4.Data
-Imports Microsoft.VisualBasic.FileIO
-
 Namespace SdkLibV40.ComSequence
+#End If
     Partial Public MustInherit Class CSdkSequence
 
         ''' <summary>

@@ -1,17 +1,30 @@
+Imports DRADEVIO.bt.psa.v4.ErrorHandler
+
+Imports DRADEVIO.bt.psa.v4.Utility
+
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.UserAuth
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.System
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.System
+Imports DRADEVIO.bt.psa.v4.SdkLibV401
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Logger
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.ComSequence
+Namespace SdkLibV401.ComSequence
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.System
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.System
-Imports DRADEVIO.bt.psa.v4.ErrorHandler
-
-Imports DRADEVIO.bt.psa.v4.Utility
 Imports DRADEVIO.bt.psa.v4.SdkLibV40
 Imports DRADEVIO.bt.psa.v4.SdkLibV40.Logger
-
 Imports DRADEVIO.bt.psa.v4.SdkLibV40.ComSequence
 Namespace SdkLibV40.ComSequence
+#End If
 Partial Public MustInherit Class CSdkSequence
     'Names of instance of data class 
 

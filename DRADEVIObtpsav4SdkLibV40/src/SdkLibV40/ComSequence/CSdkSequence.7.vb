@@ -1,10 +1,15 @@
 Imports DRADEVIO.EvbeZa.SDK.Log
-Imports DRADEVIO.bt.psa.v4.SdkLibV40.Logger
 Imports System.Text.RegularExpressions
 
 Imports DRADEVIO.bt.psa.v4.Utility
 
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Logger
+Namespace SdkLibV401.ComSequence
+#Else
+Imports DRADEVIO.bt.psa.v4.SdkLibV40.Logger
 Namespace SdkLibV40.ComSequence
+#End If
     Partial Public MustInherit Class CSdkSequence
 
 #Region "メンバー変数"

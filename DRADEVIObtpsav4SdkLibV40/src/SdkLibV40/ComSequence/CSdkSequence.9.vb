@@ -2,6 +2,25 @@ Imports System.Xml.Serialization
 Imports System.IO
 Imports System.Threading
 Imports DRADEVIO.bt.psa.v4.Data
+Imports DRADEVIO.bt.psa.v4.Utility
+Imports DRADEVIO.bt.psa.v4.Utility.Message
+Imports CAppReqGetDeviceConfiguration = DRADEVIO.bt.psa.v4.Utility.Message.CAppReqGetDeviceConfiguration
+
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting.Permanent
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.UserAuth
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Logger
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Sequence.AddressBook
+Imports CAuthDeviceSetting = DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting.Permanent.CAuthDeviceSetting
+Imports DataObjectV401 = DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DeviceManagement = DRADEVIO.bt.psa.v4.SdkLibV401.Sequence.DeviceManagement.CGet
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV401
+Namespace SdkLibV401.ComSequence
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address
@@ -10,14 +29,12 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth
 Imports DRADEVIO.bt.psa.v4.SdkLibV40.Logger
 Imports DRADEVIO.bt.psa.v4.SdkLibV40.Sequence.AddressBook
-Imports DRADEVIO.bt.psa.v4.Utility
-Imports DRADEVIO.bt.psa.v4.Utility.Message
-Imports CAppReqGetDeviceConfiguration = DRADEVIO.bt.psa.v4.Utility.Message.CAppReqGetDeviceConfiguration
 Imports CAuthDeviceSetting = DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.CAuthDeviceSetting
 Imports DataObjectV40 = DRADEVIO.bt.psa.v4.DataObjectV40
 Imports DeviceManagement = DRADEVIO.bt.psa.v4.SdkLibV40.Sequence.DeviceManagement.CGet
-
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV40
 Namespace SdkLibV40.ComSequence
+#End If
     Partial Public MustInherit Class CSdkSequence
 
 #Region "WriteAbbrPhotoData"
@@ -27,7 +44,7 @@ Namespace SdkLibV40.ComSequence
         ''' when the device lacks address-book or photo support. Returns False on the first rejected
         ''' entry or on any exception.
         ''' </summary>
-        Public Function WriteAbbrPhotoData(abbrList As DataObjectV40.Device.Address.CAbbrCollection) As Boolean
+        Public Function WriteAbbrPhotoData(abbrList As MFP.Device.Address.CAbbrCollection) As Boolean
 
             ' Returning True when the feature is unsupported lets callers treat a skipped step as
             ' success.
@@ -53,7 +70,7 @@ Namespace SdkLibV40.ComSequence
                 ' If abbrList is Nothing, this line throws, which ends in the Catch and returns
                 ' False.
                 For i = 0 To abbrList.Count - 1
-                    Dim abbr As DataObjectV40.Device.Address.CAbbr = abbrList(i)
+                    Dim abbr As MFP.Device.Address.CAbbr = abbrList(i)
                     Select Case abbr.SendConfiguration.AddressInfo.PhotoEditFlag
                         Case CEnumDefine.EEditFlag.deleted
                             ' PhotoDataはNoneだから、何もしない
@@ -221,7 +238,7 @@ Namespace SdkLibV40.ComSequence
         ''' </summary>
         ''' <param name="_UserInfoCollection"></param>
         ''' <returns>処理結果</returns>
-        Public Function DeleteUserAuthData(_UserInfoCollection As DataObjectV40.Device.UserAuth.CUserInfoCollection) As Boolean
+        Public Function DeleteUserAuthData(_UserInfoCollection As MFP.Device.UserAuth.CUserInfoCollection) As Boolean
 
             If isSupportUser() = False Then Return True
             If isSupportAuthDevice() = False Then Return True
@@ -560,7 +577,7 @@ Namespace SdkLibV40.ComSequence
         ''' DeleteUserAuthData, this does not check isSupportAuthDevice. A Nothing or empty
         ''' collection returns True with no request.
         ''' </summary>
-        Public Function DeleteUserAuthSetting(_UserInfoCollection As DataObjectV40.Device.UserAuth.CUserInfoCollection) As Boolean
+        Public Function DeleteUserAuthSetting(_UserInfoCollection As MFP.Device.UserAuth.CUserInfoCollection) As Boolean
 
             If isSupportUser() = False Then Return True
             If _UserInfoCollection Is Nothing OrElse _UserInfoCollection.Count = 0 Then

@@ -1,15 +1,22 @@
 Option Explicit On
 Option Compare Binary
 
-Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Imports DRADEVIO.OpenAPISDK.BaseLayer
-Imports DRADEVIO.bt.psa.v4.SdkLibV40.Logger
 Imports System.Xml
 
 
-Imports DRADEVIO.bt.psa.v4.SdkLibV40
 
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.Logger
+Imports DRADEVIO.bt.psa.v4.SdkLibV401
+Namespace SdkLibV401.ComSequence
+#Else
+Imports DRADEVIO.bt.psa.v4.DataObjectV40
+Imports DRADEVIO.bt.psa.v4.SdkLibV40.Logger
+Imports DRADEVIO.bt.psa.v4.SdkLibV40
 Namespace SdkLibV40.ComSequence
+#End If
 
     Partial Public MustInherit Class CSdkSequence
 

@@ -1,5 +1,18 @@
 Imports System.Xml
 
+
+
+
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting.Permanent
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.UserAuth
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.ComSequence
+Namespace SdkLibV401.ComSequence
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting
@@ -7,10 +20,8 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address
 Imports DRADEVIO.bt.psa.v4.SdkLibV40.ComSequence
-
-
-
 Namespace SdkLibV40.ComSequence
+#End If
 
     Partial Public MustInherit Class CSdkSequence
 

@@ -1,6 +1,11 @@
-Imports DRADEVIO.bt.psa.v4.DataObjectV40
 
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Namespace SdkLibV401.ComSequence
+#Else
+Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Namespace SdkLibV40.ComSequence
+#End If
 
     ''' <summary>
     ''' A sequence that FCommonProgress runs: the controllers set DeviceManagementInfo (and Device

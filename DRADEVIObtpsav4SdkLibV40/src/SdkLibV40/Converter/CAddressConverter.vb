@@ -1,27 +1,34 @@
-Imports DataObjectV40 = DRADEVIO.bt.psa.v4.DataObjectV40
 
+#If SDKLIBV401 Then
+Imports DataObjectV401 = DRADEVIO.bt.psa.v4.DataObjectV401
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV401
+Namespace SdkLibV401.Converter
+#Else
+Imports DataObjectV40 = DRADEVIO.bt.psa.v4.DataObjectV40
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV40
 Namespace SdkLibV40.Converter
+#End If
 Public Class CAddressConverter
 
     ''' <summary>
     ''' Sets edit flags in place on the given scan settings. Subject and content entries are marked
     ''' Registered when IsEntry is set and NotRegistered otherwise.
     ''' </summary>
-    Public Shared Sub SetToScanSettingFromSdk(ByRef dest As DataObjectV40.Device.AdminSetting.Permanent.CScan)
+    Public Shared Sub SetToScanSettingFromSdk(ByRef dest As MFP.Device.AdminSetting.Permanent.CScan)
         Dim i As Integer
         For i = 0 To dest.SubjectSettingList.Count - 1
             If dest.SubjectSettingList(i).IsEntry Then
-                dest.SubjectSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                dest.SubjectSettingList(i).EditFlag = MFP.Device.Common.CEnumDefine.EEditFlag.Registered
             Else
-                dest.SubjectSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                dest.SubjectSettingList(i).EditFlag = MFP.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             End If
         Next
 
         For i = 0 To dest.ContentSettingList.Count - 1
             If dest.ContentSettingList(i).IsEntry Then
-                dest.ContentSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                dest.ContentSettingList(i).EditFlag = MFP.Device.Common.CEnumDefine.EEditFlag.Registered
             Else
-                dest.ContentSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                dest.ContentSettingList(i).EditFlag = MFP.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             End If
         Next
 
@@ -30,18 +37,18 @@ Public Class CAddressConverter
             ' are treated the same and marked NotRegistered.
             If dest.PrefixSettingList(i).Prefix Is Nothing OrElse _
                 "".Equals(dest.PrefixSettingList(i).Prefix) Then
-                dest.PrefixSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                dest.PrefixSettingList(i).EditFlag = MFP.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Else
-                dest.PrefixSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                dest.PrefixSettingList(i).EditFlag = MFP.Device.Common.CEnumDefine.EEditFlag.Registered
             End If
         Next
 
         For i = 0 To dest.SuffixSettingList.Count - 1
             If dest.SuffixSettingList(i).Suffix Is Nothing OrElse _
                 "".Equals(dest.SuffixSettingList(i).Suffix) Then
-                dest.SuffixSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                dest.SuffixSettingList(i).EditFlag = MFP.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Else
-                dest.SuffixSettingList(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                dest.SuffixSettingList(i).EditFlag = MFP.Device.Common.CEnumDefine.EEditFlag.Registered
             End If
         Next
     End Sub

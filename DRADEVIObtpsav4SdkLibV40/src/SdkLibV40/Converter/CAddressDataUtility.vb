@@ -1,6 +1,13 @@
-Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common
 
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV401
+Namespace SdkLibV401.Converter
+#Else
+Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV40
 Namespace SdkLibV40.Converter
+#End If
 
     ''' <summary>
     ''' Builds register and delete lists by comparing DeviceDataB02, the original data, with
@@ -14,16 +21,16 @@ Namespace SdkLibV40.Converter
         ''' </summary>
         ''' <param name="device">デバイスデータ</param>
         ''' <returns>Abbrテーブルの変更項目</returns>
-        Public Shared Function CreateRegistAbbrList(ByVal device As DRADEVIO.bt.psa.v4.DataObjectV40.CDevice) As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbrCollection
+        Public Shared Function CreateRegistAbbrList(ByVal device As MFP.CDevice) As MFP.Device.Address.CAbbrCollection
 
-            Dim oOriginalAbbrList As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbrCollection
-            Dim oNewAbbrList As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbrCollection
-            Dim oChangedAbbrList As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbrCollection
+            Dim oOriginalAbbrList As MFP.Device.Address.CAbbrCollection
+            Dim oNewAbbrList As MFP.Device.Address.CAbbrCollection
+            Dim oChangedAbbrList As MFP.Device.Address.CAbbrCollection
             ' Entries are paired by position, not by AbbrNo. DeviceDataB02 and DeviceData must
             ' list the same slots in the same order, or unrelated entries get compared.
-            oOriginalAbbrList = DirectCast(device.DeviceDataB02.Address.AbbrCollection, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbrCollection)
-            oNewAbbrList = DirectCast(device.DeviceData.Address.AbbrCollection, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbrCollection)
-            oChangedAbbrList = New DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbrCollection
+            oOriginalAbbrList = DirectCast(device.DeviceDataB02.Address.AbbrCollection, MFP.Device.Address.CAbbrCollection)
+            oNewAbbrList = DirectCast(device.DeviceData.Address.AbbrCollection, MFP.Device.Address.CAbbrCollection)
+            oChangedAbbrList = New MFP.Device.Address.CAbbrCollection
 
             '要素数が変わっているときは全件送信扱い
             If oOriginalAbbrList.Count <> oNewAbbrList.Count Then
@@ -34,8 +41,8 @@ Namespace SdkLibV40.Converter
             End If
 
             Dim i As Integer
-            Dim oOriginalAbbr As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbr
-            Dim oNewAbbr As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbr
+            Dim oOriginalAbbr As MFP.Device.Address.CAbbr
+            Dim oNewAbbr As MFP.Device.Address.CAbbr
 
             For i = 0 To oOriginalAbbrList.Count - 1
                 oOriginalAbbr = oOriginalAbbrList.Item(i)
@@ -72,10 +79,10 @@ Namespace SdkLibV40.Converter
         ''' </summary>
         ''' <param name="list">個人アドレスの設定(抽出するもの)</param>
         ''' <returns>登録ボックスの一覧</returns>
-        Public Shared Function CreateCreatePublicBoxList(ByVal list As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbrCollection, ByVal linkList As Hashtable) As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Box.CUserBoxList
-            Dim refAbbr As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbr
-            Dim refNewBox As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Box.CBoxInfo
-            Dim oBoxList As New DRADEVIO.bt.psa.v4.DataObjectV40.Device.Box.CUserBoxList
+        Public Shared Function CreateCreatePublicBoxList(ByVal list As MFP.Device.Address.CAbbrCollection, ByVal linkList As Hashtable) As MFP.Device.Box.CUserBoxList
+            Dim refAbbr As MFP.Device.Address.CAbbr
+            Dim refNewBox As MFP.Device.Box.CBoxInfo
+            Dim oBoxList As New MFP.Device.Box.CUserBoxList
 
             ' When the list is Nothing or empty, an empty box list is returned and linkList is
             ' left untouched.
@@ -103,7 +110,7 @@ Namespace SdkLibV40.Converter
                     '送信オプションがボックスの場合
                     If refAbbr.SendConfiguration.AddressInfo.BoxMode.BoxID Is Nothing OrElse refAbbr.SendConfiguration.AddressInfo.BoxMode.BoxID.Equals("") Then
                         'ボックス名の指定したみが行われている場合(ボックスID指定の場合登録済みか置換されている)＝新規作成と判断する
-                        refNewBox = New DRADEVIO.bt.psa.v4.DataObjectV40.Device.Box.CBoxInfo
+                        refNewBox = New MFP.Device.Box.CBoxInfo
                         ' The new box gets only the name typed in the address. All other CBoxInfo
                         ' fields are left as the constructor sets them.
                         refNewBox.ComInf.BoxName = refAbbr.SendConfiguration.AddressInfo.BoxMode.Name
@@ -127,10 +134,10 @@ Namespace SdkLibV40.Converter
         ''' <param name="list">PL個人アドレスの設定(抽出するもの)</param>
         ''' <returns>登録ボックスの一覧</returns>
         ''' <revision>2010.12.02</revision>
-        Public Shared Function CreateCreatePublicBoxList(ByVal list As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKeyCollection, ByVal linkList As Hashtable) As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Box.CUserBoxList
-            Dim refAbbr As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKey
-            Dim refNewBox As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Box.CBoxInfo
-            Dim oBoxList As New DRADEVIO.bt.psa.v4.DataObjectV40.Device.Box.CUserBoxList
+        Public Shared Function CreateCreatePublicBoxList(ByVal list As MFP.Device.Address.CProgramKeyCollection, ByVal linkList As Hashtable) As MFP.Device.Box.CUserBoxList
+            Dim refAbbr As MFP.Device.Address.CProgramKey
+            Dim refNewBox As MFP.Device.Box.CBoxInfo
+            Dim oBoxList As New MFP.Device.Box.CUserBoxList
 
             ' When the list is Nothing or empty, an empty box list is returned and linkList is
             ' left untouched.
@@ -154,7 +161,7 @@ Namespace SdkLibV40.Converter
                     '送信オプションがボックスの場合
                     If refAbbr.SendConfiguration.AddressInfo.BoxMode.BoxID Is Nothing OrElse refAbbr.SendConfiguration.AddressInfo.BoxMode.BoxID.Equals("") Then
                         'ボックス名の指定したみが行われている場合(ボックスID指定の場合登録済みか置換されている)＝新規作成と判断する
-                        refNewBox = New DRADEVIO.bt.psa.v4.DataObjectV40.Device.Box.CBoxInfo
+                        refNewBox = New MFP.Device.Box.CBoxInfo
                         refNewBox.ComInf.BoxName = refAbbr.SendConfiguration.AddressInfo.BoxMode.Name
                         Dim outindex As Integer = oBoxList.Add(refNewBox)
                         ' For program keys the link value is KeyNo, not AbbrNo. A caller sharing
@@ -173,16 +180,16 @@ Namespace SdkLibV40.Converter
         ''' </summary>
         ''' <param name="device">デバイスデータ</param>
         ''' <returns>Group Abbrテーブルの変更項目</returns>
-        Public Shared Function CreateRegistGroupAbbrList(ByVal device As DRADEVIO.bt.psa.v4.DataObjectV40.CDevice) As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CGroupAbbrCollection
+        Public Shared Function CreateRegistGroupAbbrList(ByVal device As MFP.CDevice) As MFP.Device.Address.CGroupAbbrCollection
 
-            Dim oOriginalGroupAbbrList As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CGroupAbbrCollection
-            Dim oNewGroupAbbrList As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CGroupAbbrCollection
-            Dim oChangedGroupAbbrList As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CGroupAbbrCollection
+            Dim oOriginalGroupAbbrList As MFP.Device.Address.CGroupAbbrCollection
+            Dim oNewGroupAbbrList As MFP.Device.Address.CGroupAbbrCollection
+            Dim oChangedGroupAbbrList As MFP.Device.Address.CGroupAbbrCollection
             ' Groups are paired by position, so both collections must list the same slots in the
             ' same order.
-            oOriginalGroupAbbrList = DirectCast(device.DeviceDataB02.Address.GroupAbbrCollection, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CGroupAbbrCollection)
-            oNewGroupAbbrList = DirectCast(device.DeviceData.Address.GroupAbbrCollection, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CGroupAbbrCollection)
-            oChangedGroupAbbrList = New DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CGroupAbbrCollection
+            oOriginalGroupAbbrList = DirectCast(device.DeviceDataB02.Address.GroupAbbrCollection, MFP.Device.Address.CGroupAbbrCollection)
+            oNewGroupAbbrList = DirectCast(device.DeviceData.Address.GroupAbbrCollection, MFP.Device.Address.CGroupAbbrCollection)
+            oChangedGroupAbbrList = New MFP.Device.Address.CGroupAbbrCollection
 
             '要素数が変わっているときは全件送信扱い
             If oOriginalGroupAbbrList.Count <> oNewGroupAbbrList.Count Then
@@ -192,8 +199,8 @@ Namespace SdkLibV40.Converter
             End If
 
             Dim i As Integer
-            Dim oOriginalGroupAbbr As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CGroupAbbr
-            Dim oNewGroupAbbr As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CGroupAbbr
+            Dim oOriginalGroupAbbr As MFP.Device.Address.CGroupAbbr
+            Dim oNewGroupAbbr As MFP.Device.Address.CGroupAbbr
 
             For i = 0 To oOriginalGroupAbbrList.Count - 1
                 oOriginalGroupAbbr = oOriginalGroupAbbrList(i)
@@ -227,15 +234,15 @@ Namespace SdkLibV40.Converter
         ''' </summary>
         ''' <param name="device">デバイスデータ</param>
         ''' <returns>ProgramKeyテーブルの変更項目</returns>
-        Public Shared Function CreateRegistProgramKeyList(ByVal device As DRADEVIO.bt.psa.v4.DataObjectV40.CDevice) As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKeyCollection
-            Dim oOriginalProgramKeyList As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKeyCollection
-            Dim oNewProgramKeyList As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKeyCollection
-            Dim oChangedProgramKeyList As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKeyCollection
+        Public Shared Function CreateRegistProgramKeyList(ByVal device As MFP.CDevice) As MFP.Device.Address.CProgramKeyCollection
+            Dim oOriginalProgramKeyList As MFP.Device.Address.CProgramKeyCollection
+            Dim oNewProgramKeyList As MFP.Device.Address.CProgramKeyCollection
+            Dim oChangedProgramKeyList As MFP.Device.Address.CProgramKeyCollection
             ' Program keys are paired by position, so both collections must list the same slots in
             ' the same order.
-            oOriginalProgramKeyList = DirectCast(device.DeviceDataB02.Address.ProgramKeyCollection, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKeyCollection)
-            oNewProgramKeyList = DirectCast(device.DeviceData.Address.ProgramKeyCollection, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKeyCollection)
-            oChangedProgramKeyList = New DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKeyCollection
+            oOriginalProgramKeyList = DirectCast(device.DeviceDataB02.Address.ProgramKeyCollection, MFP.Device.Address.CProgramKeyCollection)
+            oNewProgramKeyList = DirectCast(device.DeviceData.Address.ProgramKeyCollection, MFP.Device.Address.CProgramKeyCollection)
+            oChangedProgramKeyList = New MFP.Device.Address.CProgramKeyCollection
 
             '要素数が変わっているときは全件送信扱い
             If oOriginalProgramKeyList.Count <> oNewProgramKeyList.Count Then
@@ -245,8 +252,8 @@ Namespace SdkLibV40.Converter
             End If
 
             Dim i As Integer
-            Dim oOriginalProgramKey As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKey
-            Dim oNewProgramKey As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKey
+            Dim oOriginalProgramKey As MFP.Device.Address.CProgramKey
+            Dim oNewProgramKey As MFP.Device.Address.CProgramKey
 
             For i = 0 To oOriginalProgramKeyList.Count - 1
                 oOriginalProgramKey = oOriginalProgramKeyList.Item(i)
@@ -279,14 +286,14 @@ Namespace SdkLibV40.Converter
         ''' </summary>
         ''' <param name="device">デバイスデータ</param>
         ''' <returns>Abbrテーブルの変更項目</returns>
-        Public Shared Function CreateDeleteAbbrList(ByVal device As DRADEVIO.bt.psa.v4.DataObjectV40.CDevice) As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbrCollection
+        Public Shared Function CreateDeleteAbbrList(ByVal device As MFP.CDevice) As MFP.Device.Address.CAbbrCollection
 
-            Dim oOriginalAbbrList As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbrCollection
-            Dim oNewAbbrList As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbrCollection
-            Dim oChangedAbbrList As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbrCollection
-            oOriginalAbbrList = DirectCast(device.DeviceDataB02.Address.AbbrCollection, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbrCollection)
-            oNewAbbrList = DirectCast(device.DeviceData.Address.AbbrCollection, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbrCollection)
-            oChangedAbbrList = New DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbrCollection
+            Dim oOriginalAbbrList As MFP.Device.Address.CAbbrCollection
+            Dim oNewAbbrList As MFP.Device.Address.CAbbrCollection
+            Dim oChangedAbbrList As MFP.Device.Address.CAbbrCollection
+            oOriginalAbbrList = DirectCast(device.DeviceDataB02.Address.AbbrCollection, MFP.Device.Address.CAbbrCollection)
+            oNewAbbrList = DirectCast(device.DeviceData.Address.AbbrCollection, MFP.Device.Address.CAbbrCollection)
+            oChangedAbbrList = New MFP.Device.Address.CAbbrCollection
 
             '要素数が変わっているときは全件送信扱い
             If oOriginalAbbrList.Count <> oNewAbbrList.Count Then
@@ -297,8 +304,8 @@ Namespace SdkLibV40.Converter
 
 
             Dim i As Integer
-            Dim oOriginalAbbr As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbr
-            Dim oNewAbbr As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbr
+            Dim oOriginalAbbr As MFP.Device.Address.CAbbr
+            Dim oNewAbbr As MFP.Device.Address.CAbbr
 
             For i = 0 To oOriginalAbbrList.Count - 1
                 oOriginalAbbr = oOriginalAbbrList.Item(i)
@@ -330,14 +337,14 @@ Namespace SdkLibV40.Converter
         ''' </summary>
         ''' <param name="device">デバイスデータ</param>
         ''' <returns>Group Abbrテーブルの変更項目</returns>
-        Public Shared Function CreateDeleteGroupAbbrList(ByVal device As DRADEVIO.bt.psa.v4.DataObjectV40.CDevice) As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CGroupAbbrCollection
+        Public Shared Function CreateDeleteGroupAbbrList(ByVal device As MFP.CDevice) As MFP.Device.Address.CGroupAbbrCollection
 
-            Dim oOriginalGroupAbbrList As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CGroupAbbrCollection
-            Dim oNewGroupAbbrList As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CGroupAbbrCollection
-            Dim oChangedGroupAbbrList As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CGroupAbbrCollection
-            oOriginalGroupAbbrList = DirectCast(device.DeviceDataB02.Address.GroupAbbrCollection, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CGroupAbbrCollection)
-            oNewGroupAbbrList = DirectCast(device.DeviceData.Address.GroupAbbrCollection, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CGroupAbbrCollection)
-            oChangedGroupAbbrList = New DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CGroupAbbrCollection
+            Dim oOriginalGroupAbbrList As MFP.Device.Address.CGroupAbbrCollection
+            Dim oNewGroupAbbrList As MFP.Device.Address.CGroupAbbrCollection
+            Dim oChangedGroupAbbrList As MFP.Device.Address.CGroupAbbrCollection
+            oOriginalGroupAbbrList = DirectCast(device.DeviceDataB02.Address.GroupAbbrCollection, MFP.Device.Address.CGroupAbbrCollection)
+            oNewGroupAbbrList = DirectCast(device.DeviceData.Address.GroupAbbrCollection, MFP.Device.Address.CGroupAbbrCollection)
+            oChangedGroupAbbrList = New MFP.Device.Address.CGroupAbbrCollection
 
             '要素数が変わっているときは全件送信扱い
             If oOriginalGroupAbbrList.Count <> oNewGroupAbbrList.Count Then
@@ -348,8 +355,8 @@ Namespace SdkLibV40.Converter
 
 
             Dim i As Integer
-            Dim oOriginalGroupAbbr As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CGroupAbbr
-            Dim oNewGroupAbbr As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CGroupAbbr
+            Dim oOriginalGroupAbbr As MFP.Device.Address.CGroupAbbr
+            Dim oNewGroupAbbr As MFP.Device.Address.CGroupAbbr
 
             For i = 0 To oOriginalGroupAbbrList.Count - 1
                 oOriginalGroupAbbr = oOriginalGroupAbbrList(i)
@@ -380,13 +387,13 @@ Namespace SdkLibV40.Converter
         ''' </summary>
         ''' <param name="device">デバイスデータ</param>
         ''' <returns>ProgramKeyテーブルの変更項目</returns>
-        Public Shared Function CreateDeleteProgramKeyList(ByVal device As DRADEVIO.bt.psa.v4.DataObjectV40.CDevice) As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKeyCollection
-            Dim oOriginalProgramKeyList As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKeyCollection
-            Dim oNewProgramKeyList As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKeyCollection
-            Dim oChangedProgramKeyList As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKeyCollection
-            oOriginalProgramKeyList = DirectCast(device.DeviceDataB02.Address.ProgramKeyCollection, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKeyCollection)
-            oNewProgramKeyList = DirectCast(device.DeviceData.Address.ProgramKeyCollection, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKeyCollection)
-            oChangedProgramKeyList = New DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKeyCollection
+        Public Shared Function CreateDeleteProgramKeyList(ByVal device As MFP.CDevice) As MFP.Device.Address.CProgramKeyCollection
+            Dim oOriginalProgramKeyList As MFP.Device.Address.CProgramKeyCollection
+            Dim oNewProgramKeyList As MFP.Device.Address.CProgramKeyCollection
+            Dim oChangedProgramKeyList As MFP.Device.Address.CProgramKeyCollection
+            oOriginalProgramKeyList = DirectCast(device.DeviceDataB02.Address.ProgramKeyCollection, MFP.Device.Address.CProgramKeyCollection)
+            oNewProgramKeyList = DirectCast(device.DeviceData.Address.ProgramKeyCollection, MFP.Device.Address.CProgramKeyCollection)
+            oChangedProgramKeyList = New MFP.Device.Address.CProgramKeyCollection
             '要素数が変わっているときは全件送信扱い
             If oOriginalProgramKeyList.Count <> oNewProgramKeyList.Count Then
                 ' Nothing means the counts differ. An empty collection means there is nothing to
@@ -394,8 +401,8 @@ Namespace SdkLibV40.Converter
                 Return Nothing
             End If
             Dim i As Integer
-            Dim oOriginalProgramKey As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKey
-            Dim oNewProgramKey As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKey
+            Dim oOriginalProgramKey As MFP.Device.Address.CProgramKey
+            Dim oNewProgramKey As MFP.Device.Address.CProgramKey
             For i = 0 To oOriginalProgramKeyList.Count - 1
                 oOriginalProgramKey = oOriginalProgramKeyList.Item(i)
                 oNewProgramKey = oNewProgramKeyList.Item(i)
@@ -421,8 +428,8 @@ Namespace SdkLibV40.Converter
         ''' </summary>
         ''' <param name="_AbbrCollection">Abbrテーブル</param>
         ''' <returns>Abbrテーブルの「登録済み」の情報</returns>
-        Public Shared Function GetRegisteredData(ByVal _AbbrCollection As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbrCollection) As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbrCollection
-            Dim oAbbrCollection As New DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbrCollection
+        Public Shared Function GetRegisteredData(ByVal _AbbrCollection As MFP.Device.Address.CAbbrCollection) As MFP.Device.Address.CAbbrCollection
+            Dim oAbbrCollection As New MFP.Device.Address.CAbbrCollection
 
             For i As Integer = 0 To _AbbrCollection.Count - 1
                 ' Only REGISTED entries are kept. ADD, EDIT, DELETE and DASH entries are all
@@ -440,8 +447,8 @@ Namespace SdkLibV40.Converter
         ''' </summary>
         ''' <param name="_GroupAbbrCollection">Group Abbrテーブル</param>
         ''' <returns>Group Abbrテーブルの「登録済み」の情報</returns>
-        Public Shared Function GetRegisteredData(ByVal _GroupAbbrCollection As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CGroupAbbrCollection) As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CGroupAbbrCollection
-            Dim oGroupAbbrCollection As New DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CGroupAbbrCollection
+        Public Shared Function GetRegisteredData(ByVal _GroupAbbrCollection As MFP.Device.Address.CGroupAbbrCollection) As MFP.Device.Address.CGroupAbbrCollection
+            Dim oGroupAbbrCollection As New MFP.Device.Address.CGroupAbbrCollection
 
             For i As Integer = 0 To _GroupAbbrCollection.Count - 1
                 If _GroupAbbrCollection(i).EditFlag = CEnumDefine.EEditFlag.Registered Then
@@ -457,8 +464,8 @@ Namespace SdkLibV40.Converter
         ''' </summary>
         ''' <param name="_ProgramKeyCollection">ProgramKeyテーブル</param>
         ''' <returns>ProgramKeyテーブルの「登録済み」の情報</returns>
-        Public Shared Function GetRegisteredData(ByVal _ProgramKeyCollection As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKeyCollection) As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKeyCollection
-            Dim oProgramKeyCollection As New DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKeyCollection
+        Public Shared Function GetRegisteredData(ByVal _ProgramKeyCollection As MFP.Device.Address.CProgramKeyCollection) As MFP.Device.Address.CProgramKeyCollection
+            Dim oProgramKeyCollection As New MFP.Device.Address.CProgramKeyCollection
 
             For i As Integer = 0 To _ProgramKeyCollection.Count - 1
                 If _ProgramKeyCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.Registered Then
@@ -474,7 +481,7 @@ Namespace SdkLibV40.Converter
         ''' </summary>
         ''' <param name="oAbbrCollection">アドレス帳情報</param>
         ''' <param name="oUserBoxList">ユーザーボックスリスト</param>
-        Public Shared Sub UpdateBoxNameForAddress(ByVal oAbbrCollection As DataObjectV40.Device.Address.CAbbrCollection, ByVal oUserBoxList As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Box.CUserBoxList)
+        Public Shared Sub UpdateBoxNameForAddress(ByVal oAbbrCollection As MFP.Device.Address.CAbbrCollection, ByVal oUserBoxList As MFP.Device.Box.CUserBoxList)
 
             ' If either input is Nothing or empty, the address entries are left unchanged.
             If oAbbrCollection Is Nothing Then
@@ -527,7 +534,7 @@ Namespace SdkLibV40.Converter
         ''' </summary>
         ''' <param name="oProgramKeyCollection">アドレス帳情報</param>
         ''' <param name="oUserBoxList">ユーザーボックスリスト</param>
-        Public Shared Sub UpdateBoxNameForAddress(ByVal oProgramKeyCollection As DataObjectV40.Device.Address.CProgramKeyCollection, ByVal oUserBoxList As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Box.CUserBoxList)
+        Public Shared Sub UpdateBoxNameForAddress(ByVal oProgramKeyCollection As MFP.Device.Address.CProgramKeyCollection, ByVal oUserBoxList As MFP.Device.Box.CUserBoxList)
 
             ' If either input is Nothing or empty, the program key entries are left unchanged.
             If oProgramKeyCollection Is Nothing Then

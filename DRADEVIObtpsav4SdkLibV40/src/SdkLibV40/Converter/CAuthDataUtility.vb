@@ -1,9 +1,17 @@
 Option Strict On
 Option Explicit On
+
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV401
+Namespace SdkLibV401.Converter
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common
-
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV40
 Namespace SdkLibV40.Converter
+#End If
     ''' <summary>
     ''' 認証情報編集に使用する便利関数を提供するクラスを定義します
     ''' </summary>
@@ -12,7 +20,7 @@ Namespace SdkLibV40.Converter
         ''' <summary>
         ''' Collects copies of users flagged NEW or EDIT. Users with any other flag are ignored.
         ''' </summary>
-        Public Shared Function CreateRegistUserList(ByVal device As v4.DataObjectV40.CDevice) As UserAuth.CUserInfoCollection
+        Public Shared Function CreateRegistUserList(ByVal device As MFP.CDevice) As UserAuth.CUserInfoCollection
             Dim allUserList As UserAuth.CUserInfoCollection
             Dim registUserList As UserAuth.CUserInfoCollection
             Dim userInfo As UserAuth.CUserInfo
@@ -45,7 +53,7 @@ Namespace SdkLibV40.Converter
         ''' </summary>
         ''' <param name="device">CDevice[IN]:デバイスオブジェクト</param>
         ''' <returns>登録対象ユーザー情報一覧</returns>
-        Public Shared Function CreateRegistUserListOmitIcCard(ByVal device As v4.DataObjectV40.CDevice) As UserAuth.CUserInfoCollection
+        Public Shared Function CreateRegistUserListOmitIcCard(ByVal device As MFP.CDevice) As UserAuth.CUserInfoCollection
             Dim allUserList As UserAuth.CUserInfoCollection
             Dim tergetRegistUser As Boolean
             Dim registUserList As UserAuth.CUserInfoCollection
@@ -242,7 +250,7 @@ Namespace SdkLibV40.Converter
             Return deleteUserList
         End Function
 
-        Public Shared Function CreateAppendUserList(ByVal device As v4.DataObjectV40.CDevice) As UserAuth.CUserInfoCollection
+        Public Shared Function CreateAppendUserList(ByVal device As MFP.CDevice) As UserAuth.CUserInfoCollection
             Dim allUserList As UserAuth.CUserInfoCollection
             Dim appendUserList As UserAuth.CUserInfoCollection
             Dim userInfo As UserAuth.CUserInfo
@@ -343,7 +351,7 @@ Namespace SdkLibV40.Converter
 
         End Function
 
-        Public Shared Function CreateRegistPublicUserSetting(ByVal device As v4.DataObjectV40.CDevice) As UserAuth.CUserInfo
+        Public Shared Function CreateRegistPublicUserSetting(ByVal device As MFP.CDevice) As UserAuth.CUserInfo
             Dim registUser As UserAuth.CUserInfo
 
             registUser = New UserAuth.CUserInfo()
@@ -355,7 +363,7 @@ Namespace SdkLibV40.Converter
 
         End Function
 
-        Public Shared Function CreateRegistTrackList(ByVal device As v4.DataObjectV40.CDevice) _
+        Public Shared Function CreateRegistTrackList(ByVal device As MFP.CDevice) _
                                                         As UserAuth.CTrackInfoCollection
             Dim allTrackList As UserAuth.CTrackInfoCollection
             Dim registTrackList As UserAuth.CTrackInfoCollection
@@ -381,7 +389,7 @@ Namespace SdkLibV40.Converter
             Return registTrackList
         End Function
 
-        Public Shared Function CreateAppendTrackList(ByVal device As v4.DataObjectV40.CDevice) _
+        Public Shared Function CreateAppendTrackList(ByVal device As MFP.CDevice) _
             As UserAuth.CTrackInfoCollection
             Dim allTrackList As UserAuth.CTrackInfoCollection
             Dim appendTrackList As UserAuth.CTrackInfoCollection
@@ -406,7 +414,7 @@ Namespace SdkLibV40.Converter
             Return appendTrackList
         End Function
 
-        Public Shared Function CreateDeleteUserList(ByVal device As v4.DataObjectV40.CDevice) As UserAuth.CUserInfoCollection
+        Public Shared Function CreateDeleteUserList(ByVal device As MFP.CDevice) As UserAuth.CUserInfoCollection
             Dim allUserList As UserAuth.CUserInfoCollection
             Dim deleteUserList As UserAuth.CUserInfoCollection
             Dim userInfo As UserAuth.CUserInfo
@@ -433,7 +441,7 @@ Namespace SdkLibV40.Converter
 
         ''' <summary>情報を確認し公開用ボックスのユーザを作る</summary>
         ''' <param name="device">Deviceデータ</param>
-        Public Shared Function CreateChangeToPublicUserList(ByVal device As v4.DataObjectV40.CDevice) As Box.CUserBoxList
+        Public Shared Function CreateChangeToPublicUserList(ByVal device As MFP.CDevice) As Box.CUserBoxList
             Dim _UserCollection As UserAuth.CUserInfoCollection
             Dim _BoxList As Box.CUserBoxList
             Dim _BoxListTemp As Box.CUserBoxList
@@ -461,7 +469,7 @@ Namespace SdkLibV40.Converter
             Return _BoxList
         End Function
 
-        Public Shared Function CreateChangeGroupToPublicUserBoxList(ByVal device As v4.DataObjectV40.CDevice) As Box.CUserBoxList
+        Public Shared Function CreateChangeGroupToPublicUserBoxList(ByVal device As MFP.CDevice) As Box.CUserBoxList
             Dim _TrackCollection As UserAuth.CTrackInfoCollection
             Dim _BoxList As Box.CUserBoxList
             Dim _BoxListTemp As Box.CUserBoxList
@@ -489,7 +497,7 @@ Namespace SdkLibV40.Converter
         End Function
 
 
-        Public Shared Function CreateDeleteTrackList(ByVal device As v4.DataObjectV40.CDevice) As UserAuth.CTrackInfoCollection
+        Public Shared Function CreateDeleteTrackList(ByVal device As MFP.CDevice) As UserAuth.CTrackInfoCollection
             Dim allTrackList As UserAuth.CTrackInfoCollection
             Dim deleteTrackList As UserAuth.CTrackInfoCollection
             Dim tackAuth As UserAuth.CTrackInfo

@@ -1,6 +1,13 @@
-Imports DRADEVIO.bt.psa.v4.SdkLibV40.ComSequence
 
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.ComSequence
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV401
+Namespace SdkLibV401.PublicInterface
+#Else
+Imports DRADEVIO.bt.psa.v4.SdkLibV40.ComSequence
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV40
 Namespace SdkLibV40.PublicInterface
+#End If
   ''' <summary>
   ''' Loads a device's detailed settings through CDetailInfoLoadSequence behind a modal progress
   ''' dialog that the user can cancel.
@@ -88,11 +95,11 @@ Namespace SdkLibV40.PublicInterface
       End Get
     End Property
 
-    Public Property Device() As DataObjectV40.CDevice
+    Public Property Device() As MFP.CDevice
       Get
         Return m_ComExecutable.Device
       End Get
-      Set(ByVal value As DataObjectV40.CDevice)
+      Set(ByVal value As MFP.CDevice)
         m_ComExecutable.Device = value
       End Set
     End Property

@@ -1,6 +1,13 @@
-Imports DRADEVIO.bt.psa.v4.SdkLibV40.ComSequence
 
+#If SDKLIBV401 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV401.ComSequence
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV401
+Namespace SdkLibV401.PublicInterface
+#Else
+Imports DRADEVIO.bt.psa.v4.SdkLibV40.ComSequence
+Imports MFP = DRADEVIO.bt.psa.v4.DataObjectV40
 Namespace SdkLibV40.PublicInterface
+#End If
   ''' <summary>
   ''' Writes a device's detailed settings back through CDetailInfoWriteSequence behind a modal
   ''' progress dialog.
@@ -15,7 +22,7 @@ Namespace SdkLibV40.PublicInterface
     Sub New(ByVal _LogFolderPath As String, _
             ByVal _DataFolderPath As String, _
             ByVal _CryptoKey As String, _
-            ByVal _TargetDevice As DataObjectV40.CDevice, _
+            ByVal _TargetDevice As MFP.CDevice, _
             ByVal _DeviceManagementInfo As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo, _
             ByVal _CreateUserBoxAuto As Boolean, _
             ByVal _Parent As System.Windows.Forms.Form)
@@ -84,11 +91,11 @@ Namespace SdkLibV40.PublicInterface
     ''' <summary>
     ''' Passes straight through to the sequence; no copy is made here.
     ''' </summary>
-    Public Property Device() As DataObjectV40.CDevice
+    Public Property Device() As MFP.CDevice
       Get
         Return m_ComExecutable.Device
       End Get
-      Set(ByVal value As DataObjectV40.CDevice)
+      Set(ByVal value As MFP.CDevice)
         m_ComExecutable.Device = value
       End Set
     End Property
