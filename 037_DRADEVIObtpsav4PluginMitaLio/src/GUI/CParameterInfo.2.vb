@@ -18,9 +18,20 @@ Namespace GUI
         Private myIsEditedNode(62) As Boolean
         ''' <summary>
         ''' There are seven texts, indexes 0 to 6, filled in the constructor in the order Add,
-        ''' Delete, Update, Unregistered, Registered, Error, Duplicate.
+        ''' Update, Delete, Unregistered, Registered, Error, Duplicate.
         ''' </summary>
         Private myEditModeString(6) As String
+        ''' <summary>
+        ''' The index of each edit state's text in myEditModeString (GetStatusMessage reads it).
+        ''' </summary>
+        Private Enum EEditMode
+            [New] = 0
+            Update = 1
+            Delete = 2
+            Nomal = 4
+            AnalyzeError = 5
+            Damask = 6
+        End Enum
         ''' <summary>
         ''' The upper bound is TreeItem_BoxInfo - 1, so the array holds TreeItem_BoxInfo entries.
         ''' Every index written below, including the TreeItem_ constants used as indices, must stay
@@ -81,8 +92,8 @@ Namespace GUI
 
             '文字列リソース
             myEditModeString(0) = MitaLio.Library.CResource.GetResource("EditMode_Add", "", "")
-            myEditModeString(1) = MitaLio.Library.CResource.GetResource("EditMode_Delete", "", "")
-            myEditModeString(2) = MitaLio.Library.CResource.GetResource("EditMode_Update", "", "")
+            myEditModeString(1) = MitaLio.Library.CResource.GetResource("EditMode_Update", "", "")
+            myEditModeString(2) = MitaLio.Library.CResource.GetResource("EditMode_Delete", "", "")
             myEditModeString(3) = MitaLio.Library.CResource.GetResource("EditMode_Unregistered", "", "")
             myEditModeString(4) = MitaLio.Library.CResource.GetResource("EditMode_Registered", "", "")
             myEditModeString(5) = MitaLio.Library.CResource.GetResource("EditMode_Error", "", "")

@@ -407,22 +407,22 @@ CMitaLioTypes.FunctionTreeNodeType.AuthProhibitionSetting '認証設定（機能
         ''' 編集モードによって文字列を返す
         ''' </summary>
         Public Function GetStatusMessage(ByVal objEditFlag As CEnumDefine.EEditFlag) As String
-            ' The text for each edit flag comes from myEditModeString, indexed by EEditMode. NONE
-            ' and any flag not listed return an empty string.
+            ' The text for each edit flag comes from myEditModeString, indexed by EEditMode. An
+            ' unregistered entry and any flag not listed return an empty string.
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.EDIT_NOMAL
+                Case CEnumDefine.EEditFlag.Registered
                     Return myEditModeString(EEditMode.Nomal)
-                Case CEnumDefine.EEditFlag.EDIT_UPDATE
+                Case CEnumDefine.EEditFlag.Modified
                     Return myEditModeString(EEditMode.Update)
-                Case CEnumDefine.EEditFlag.EDIT_NEW
+                Case CEnumDefine.EEditFlag.Appended
                     Return myEditModeString(EEditMode.New)
-                Case CEnumDefine.EEditFlag.NONE
+                Case CEnumDefine.EEditFlag.NotRegistered
                     Return ""
-                Case CEnumDefine.EEditFlag.EDIT_ERROR
+                Case CEnumDefine.EEditFlag.OnError
                     Return myEditModeString(EEditMode.AnalyzeError)
-                Case CEnumDefine.EEditFlag.EDIT_DELETE
+                Case CEnumDefine.EEditFlag.Deleted
                     Return myEditModeString(EEditMode.Delete)
-                Case CEnumDefine.EEditFlag.EDIT_DAMASK
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return myEditModeString(EEditMode.Damask)
                 Case Else
                     Return ""

@@ -959,7 +959,7 @@ Namespace GUI
             If myDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.Admin).DoLoad Then
                 UpdateAdminTree(enmResisterFlag, objDevice)
             Else
-                enmResisterFlag = EEditFlag.FuncEnable
+                enmResisterFlag = EEditFlag.NotRegistered
             End If
             myFDeviceView.SetMenuEnabled()
 
@@ -991,7 +991,7 @@ Namespace GUI
             If myDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.Admin).DoLoad Then
                 UpdateAdminTree(enmResisterFlag, objDevice)
             Else
-                enmResisterFlag = EEditFlag.FuncEnable
+                enmResisterFlag = EEditFlag.NotRegistered
             End If
             myFDeviceView.SetMenuEnabled()
 

@@ -433,8 +433,8 @@ Namespace GUI
         ''' </summary>
         Private Function IsAdminSettingError(ByVal enmEditFlag As DataObjectV401.Device.Common.CEnumDefine.EEditFlag) As Boolean
             Select Case enmEditFlag
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.DELETE_FROM_DB _
-                , DataObjectV401.Device.Common.CEnumDefine.EEditFlag.WRITE_ERR
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError _
+                , DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return True
                 Case Else
                     Return False
@@ -447,9 +447,9 @@ Namespace GUI
         ''' </summary>
         Private Function IsAdminSettingEdited(ByVal enmEditFlag As DataObjectV401.Device.Common.CEnumDefine.EEditFlag) As Boolean
             Select Case enmEditFlag
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.ADD_FROM_INSERT_TABLE _
-                , DataObjectV401.Device.Common.CEnumDefine.EEditFlag.EDIT_FROM_INSERT_TABLE _
-                , DataObjectV401.Device.Common.CEnumDefine.EEditFlag.EDIT_FROM_FILE
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended _
+                , DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified _
+                , DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                     Return True
 

@@ -120,14 +120,14 @@ Namespace MainControl
             Dim nCount As Integer
             ' ユーザボックス自動作成追加
             Dim boxinfo As DataObjectV401.Device.Box.CBoxInfo
-            ' The two box-creation passes must run before the passes that turn Deleted and Edit
-            ' into Entry, because they pick entries by those flags. Run afterwards, they would
+            ' The two box-creation passes must run before the passes that turn Appended and Modified
+            ' into Registered, because they pick entries by those flags. Run afterwards, they would
             ' match nothing.
             For nCount = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1
                 Dim li As DataObjectV401.Device.Address.CAbbr = _Device.DeviceData.Address.AbbrCollection.Item(nCount)
 
                 Select Case li.EditFlag
-                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit
+                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                         '送信先情報が入っているかを確認
                         Select Case CStr(li.SendConfiguration.AddressInfo.SendMode)
                             Case "Box"
@@ -161,7 +161,7 @@ Namespace MainControl
                 Dim li As DataObjectV401.Device.Address.CProgramKey = _Device.DeviceData.Address.ProgramKeyCollection.Item(nCount)
 
                 Select Case li.EditFlag
-                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit
+                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                         '送信先情報が入っているかを確認
                         Select Case CStr(li.SendConfiguration.AddressInfo.SendMode)
                             Case "Box"
@@ -192,8 +192,8 @@ Namespace MainControl
                     '--------------------------------------------------------
                     ' カスタム編集は カスタム登録へ
                     '--------------------------------------------------------
-                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit
-                        li.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Entry
+                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                        li.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
                         ' The SMB update runs only for entries that become Entry. NoEdited entries
                         ' are replaced without it.
                         Plugin.MitaLio.Utility.CAddressSetting.UpdateSmbData(li.SendConfiguration.AddressInfo)
@@ -201,10 +201,10 @@ Namespace MainControl
                         '--------------------------------------------------------
                         ' 未編集は 新規作成から削除する
                         '--------------------------------------------------------
-                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEdited
+                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Dim li2 As New DataObjectV401.Device.Address.CAbbr()
                         li2.AbbrNo = li.AbbrNo
-                        li2.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEntry
+                        li2.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         li = li2
                 End Select
                 _Device.DeviceData.Address.AbbrCollection.Item(nCount) = li
@@ -218,16 +218,16 @@ Namespace MainControl
                     '--------------------------------------------------------
                     ' カスタム編集は カスタム登録へ
                     '--------------------------------------------------------
-                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit
-                        li.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Entry
+                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                        li.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
 
                         '--------------------------------------------------------
                         ' 未編集は 新規作成から削除する
                         '--------------------------------------------------------
-                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEdited
+                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Dim li2 As New DataObjectV401.Device.Address.CGroupAbbr()
                         li2.GroupAbbrNo = li.GroupAbbrNo
-                        li2.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEntry
+                        li2.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         li = li2
                 End Select
                 _Device.DeviceData.Address.GroupAbbrCollection.Item(nCount) = li
@@ -242,17 +242,17 @@ Namespace MainControl
                     '--------------------------------------------------------
                     ' カスタム編集は カスタム登録へ
                     '--------------------------------------------------------
-                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit
-                        li.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Entry
+                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                        li.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
                         Plugin.MitaLio.Utility.CAddressSetting.UpdateSmbData(li.SendConfiguration.AddressInfo)
 
                         '--------------------------------------------------------
                         ' 未編集は 新規作成から削除する
                         '--------------------------------------------------------
-                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEdited
+                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Dim li2 As New DataObjectV401.Device.Address.CProgramKey()
                         li2.KeyNo = li.KeyNo
-                        li2.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEntry
+                        li2.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         li = li2
                 End Select
                 _Device.DeviceData.Address.ProgramKeyCollection.Item(nCount) = li
@@ -266,15 +266,15 @@ Namespace MainControl
                     '--------------------------------------------------------
                     ' カスタム編集は カスタム登録へ
                     '--------------------------------------------------------
-                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit
-                        li.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Entry
+                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                        li.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
                         '--------------------------------------------------------
                         ' 未編集は 新規作成から削除する
                         '--------------------------------------------------------
-                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEdited
+                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Dim li2 As New DataObjectV401.Device.Address.Parameter.CProgramPageName()
                         li2.Index = li.Index
-                        li2.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEntry
+                        li2.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         li = li2
                 End Select
                 _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Item(nCount) = li
@@ -289,39 +289,39 @@ Namespace MainControl
                 ' set to "False".
                 For nCount = 0 To .SubjectSettingList.Count - 1
                     Select Case .SubjectSettingList(nCount).EditFlag
-                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit
-                            .SubjectSettingList(nCount).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Entry
-                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEdited
+                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                            .SubjectSettingList(nCount).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
                             .SubjectSettingList(nCount).Entry = Boolean.FalseString
                             .SubjectSettingList(nCount).ClearData()
-                            .SubjectSettingList(nCount).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEntry
+                            .SubjectSettingList(nCount).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     End Select
                 Next nCount
                 For nCount = 0 To .ContentSettingList.Count - 1
                     Select Case .ContentSettingList(nCount).EditFlag
-                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit
-                            .ContentSettingList(nCount).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Entry
-                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEdited
+                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                            .ContentSettingList(nCount).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
                             .ContentSettingList(nCount).ClearData()
-                            .ContentSettingList(nCount).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEntry
+                            .ContentSettingList(nCount).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     End Select
                 Next nCount
                 For nCount = 0 To .PrefixSettingList.Count - 1
                     Select Case .PrefixSettingList(nCount).EditFlag
-                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit
-                            .PrefixSettingList(nCount).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Entry
-                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEdited
+                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                            .PrefixSettingList(nCount).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
                             .PrefixSettingList(nCount).ClearData()
-                            .PrefixSettingList(nCount).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEntry
+                            .PrefixSettingList(nCount).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     End Select
                 Next nCount
                 For nCount = 0 To .SuffixSettingList.Count - 1
                     Select Case .SuffixSettingList(nCount).EditFlag
-                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit
-                            .SuffixSettingList(nCount).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Entry
-                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEdited
+                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                            .SuffixSettingList(nCount).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
                             .SuffixSettingList(nCount).ClearData()
-                            .SuffixSettingList(nCount).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEntry
+                            .SuffixSettingList(nCount).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     End Select
                 Next nCount
             End With
@@ -331,13 +331,13 @@ Namespace MainControl
             '----------------------------------------------------------------
             Plugin.MitaLio.Utility.CAuthSetting.UpdateSmbData(_Device.DeviceData.Authentication.AuthSetting)
             ' ログイン設定自体は常に Entry 扱い
-            _Device.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Entry
+            _Device.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
 
             ' Walks backwards so that RemoveAt does not shift items not yet visited.
             For nCount = _Device.DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
                 Dim li As DataObjectV401.Device.UserAuth.CUserInfo = _Device.DeviceData.Authentication.UserCollection.Item(nCount)
                 Select Case li.EditFlag
-                    Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEdited
+                    Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
                         _Device.DeviceData.Authentication.UserCollection.RemoveAt(nCount)
                 End Select
             Next nCount
@@ -358,7 +358,7 @@ Namespace MainControl
                 For nCount = 0 To _Device.DeviceData.Authentication.UserCollection.Count - 1
                     Dim li As DataObjectV401.Device.UserAuth.CUserInfo = _Device.DeviceData.Authentication.UserCollection.Item(nCount)
                     Select Case li.EditFlag
-                        Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                             'ボックス作成処理(Privateボックス作成)
                             boxinfo = New v4.DataObjectV401.Device.Box.CBoxInfo()
                             ' The box name is the user's renumbered AuthNo, e.g. "3", and the
@@ -376,8 +376,8 @@ Namespace MainControl
             For nCount = _Device.DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
                 Dim li As DataObjectV401.Device.UserAuth.CUserInfo = _Device.DeviceData.Authentication.UserCollection.Item(nCount)
                 Select Case li.EditFlag
-                    Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Entry
-                        li.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Entry
+                    Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                        li.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
                         '指紋認証
                         If (_Device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.IsBiometric() AndAlso Not (li.UserAuthData.AuthData Is Nothing) AndAlso (li.UserAuthData.AuthData.Length > 0)) Then
                             li.UserAuthData.DeviceAuthMethod = "BiometricAuth"
@@ -403,15 +403,15 @@ Namespace MainControl
             For nCount = _Device.DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
                 Dim li As DataObjectV401.Device.UserAuth.CTrackInfo = _Device.DeviceData.Authentication.TrackCollection.Item(nCount)
                 Select Case li.EditFlag
-                    Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEdited
+                    Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
                         _Device.DeviceData.Authentication.TrackCollection.RemoveAt(nCount)
                 End Select
             Next nCount
             For nCount = _Device.DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
                 Dim li As DataObjectV401.Device.UserAuth.CTrackInfo = _Device.DeviceData.Authentication.TrackCollection.Item(nCount)
                 Select Case li.EditFlag
-                    Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Entry
-                        li.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Entry
+                    Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                        li.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
                 End Select
                 _Device.DeviceData.Authentication.TrackCollection.Item(nCount) = li
             Next nCount
@@ -429,15 +429,15 @@ Namespace MainControl
             For nCount = 0 To _Device.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Count - 1
                 Dim li As DataObjectV401.Device.UserAuth.Parameter.CAuthenticationServerInfo = _Device.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(nCount)
                 Select Case li.EditFlag
-                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Entry
-                        li.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Entry
+                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                        li.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
                         li.IsEntryInfo = True
 
-                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEdited
+                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Dim li2 As New DataObjectV401.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                         li2.Index = li.Index
                         li2.IsEntryInfo = False
-                        li2.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEntry
+                        li2.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         li = li2
                 End Select
                 _Device.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(nCount) = li
@@ -682,7 +682,7 @@ Namespace MainControl
                 addressAbbrData.AbbrNo = (nCount1).ToString("D3")
                 ' Slots start as NoEntry, so the write-time normalisation passes leave them
                 ' unchanged until they are edited.
-                addressAbbrData.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEntry
+                addressAbbrData.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                 device.DeviceDataB02.Address.AbbrCollection.Add(addressAbbrData.Copy())
             Next nCount1
@@ -690,14 +690,14 @@ Namespace MainControl
                 Dim groupAddressAbbrData As New DataObjectV401.Device.Address.CGroupAbbr()
                 'アドレス帳作成
                 groupAddressAbbrData.GroupAbbrNo = (nCount1).ToString("D3")
-                groupAddressAbbrData.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEntry
+                groupAddressAbbrData.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 device.DeviceDataB02.Address.GroupAbbrCollection.Add(groupAddressAbbrData.Copy())
             Next nCount1
             For nCount1 As Integer = 1 To 400
                 Dim programKeyData As New DataObjectV401.Device.Address.CProgramKey
                 'アドレス帳作成
                 programKeyData.KeyNo = (nCount1).ToString("D3")
-                programKeyData.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEntry
+                programKeyData.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 device.DeviceDataB02.Address.ProgramKeyCollection.Add(programKeyData.Copy())
             Next nCount1
             ' At 12 keys per page, 34 pages hold 408 keys, the smallest page count that covers the
@@ -709,7 +709,7 @@ Namespace MainControl
                 programPageData.Name = "PAGE" + nCount1.ToString()
                 programPageData.IsEntry = True
                 ' Pages start as Entry rather than NoEntry, with the names "PAGE1" to "PAGE34".
-                programPageData.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Entry
+                programPageData.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
                 device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList.Add(programPageData.Copy())
             Next nCount1
 

@@ -149,7 +149,7 @@ Partial Public Class CMfpWriteControl
             ' Only entries flagged Add or None are converted; entries with other edit flags are
             ' left as they are.
             Select Case targetData.Address.AbbrCollection(intLcv).EditFlag
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                     CAddressSetting.UpdateSmbData(targetData.Address.AbbrCollection(intLcv).SendConfiguration.AddressInfo)
             End Select
         Next
@@ -157,13 +157,13 @@ Partial Public Class CMfpWriteControl
         For intLcv As Integer = 0 To targetData.Address.ProgramKeyCollection.Count - 1
 
             Select Case targetData.Address.ProgramKeyCollection(intLcv).EditFlag
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                     CAddressSetting.UpdateSmbData(targetData.Address.ProgramKeyCollection(intLcv).SendConfiguration.AddressInfo)
             End Select
         Next
 
         'グループ
-        If targetData.Authentication.AuthSetting.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None Then
+        If targetData.Authentication.AuthSetting.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified Then
             CAuthSetting.UpdateSmbData(targetData.Authentication.AuthSetting)
         End If
 

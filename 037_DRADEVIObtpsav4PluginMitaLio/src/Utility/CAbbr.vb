@@ -103,7 +103,7 @@ Namespace Utility
                         ' Only registered entries are checked. A failing entry is marked
                         ' eEntryError rather than removed.
                         If Not Validator(objAbbr, strErrorResource, sUseBoxID, devDate) Then
-                            .EditFlag = CEnumDefine.EEditFlag.eEntryError
+                            .EditFlag = CEnumDefine.EEditFlag.OnError
                         End If
                     End If
                 End With
@@ -189,9 +189,9 @@ Namespace Utility
                 ' and eEntryError, counts toward the empty total. Example: 100 slots with 30 such
                 ' entries give 70 empty.
                 Select Case objAbbr.EditFlag
-                    Case CEnumDefine.EEditFlag.None, _
-                        CEnumDefine.EEditFlag.eEdit, _
-                        CEnumDefine.EEditFlag.eAdd
+                    Case CEnumDefine.EEditFlag.Registered, _
+                        CEnumDefine.EEditFlag.Modified, _
+                        CEnumDefine.EEditFlag.Appended
                         intEntryCount += 1
                 End Select
             Next
@@ -275,8 +275,8 @@ Namespace Utility
             Dim i As Integer, j As Integer
             For i = 0 To objFromData.Count - 1
                 For j = intEditIndex To objToData.Count - 1
-                    If objToData(j).EditFlag = CEnumDefine.EEditFlag.eEmpty Then
-                        objFromData(i).EditFlag = CEnumDefine.EEditFlag.eAdd
+                    If objToData(j).EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
+                        objFromData(i).EditFlag = CEnumDefine.EEditFlag.Appended
                         ' The source entry takes over the target slot's number, so the speed-dial
                         ' number of the slot stays fixed. This changes the source entry's EditFlag
                         ' and AbbrNo as a side effect.
@@ -285,7 +285,7 @@ Namespace Utility
                         ' An entry that fails validation is still pasted and counted, but is
                         ' marked eEntryError so it shows up as an error.
                         If Not Validator(objToData(j), strErrorResource, True.ToString, Now.ToString) Then
-                            objToData(j).EditFlag = CEnumDefine.EEditFlag.eEntryError
+                            objToData(j).EditFlag = CEnumDefine.EEditFlag.OnError
                         End If
                         ' The search resumes after the slot just filled, so two source entries
                         ' never land in the same slot. Slots that are not eEmpty are skipped, not
@@ -472,7 +472,7 @@ Namespace Utility
 
             ' No prompt is shown and no links change for an empty entry, or when the old and new
             ' send modes map to the same send group.
-            If (objEditAbbr.EditFlag = CEnumDefine.EEditFlag.eEmpty) Then
+            If (objEditAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered) Then
                 Return System.Windows.Forms.DialogResult.OK
             End If
             If enumOldSendMode = enumCurrentSendMode Then
@@ -510,8 +510,8 @@ Namespace Utility
                                 Next
                                 If Not (nIndex = -1) Then
                                     .AbbrNoList.RemoveAt(nIndex)
-                                    If .EditFlag = CEnumDefine.EEditFlag.eEdit Then
-                                        .EditFlag = CEnumDefine.EEditFlag.None
+                                    If .EditFlag = CEnumDefine.EEditFlag.Modified Then
+                                        .EditFlag = CEnumDefine.EEditFlag.Registered
                                     End If
                                     nCount -= 1
                                 End If
@@ -649,8 +649,8 @@ Namespace Utility
             Dim i As Integer, j As Integer
             For i = 0 To objFromData.Count - 1
                 For j = intEditIndex To objToData.Count - 1
-                    If objToData(j).EditFlag = CEnumDefine.EEditFlag.eEmpty Then
-                        objFromData(i).EditFlag = CEnumDefine.EEditFlag.eAdd
+                    If objToData(j).EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
+                        objFromData(i).EditFlag = CEnumDefine.EEditFlag.Appended
                         objFromData(i).AbbrNo = objToData(j).AbbrNo
                         ' The pasted entry's S/MIME state must match its new slot. If it is marked
                         ' "Exist" but has no setting, it is downgraded to "NoExist", so the
@@ -665,7 +665,7 @@ Namespace Utility
                             End If
                         End If
                         If Not Validator(objToData(j), strErrorResource, True.ToString, Now.ToString) Then
-                            objToData(j).EditFlag = CEnumDefine.EEditFlag.eEntryError
+                            objToData(j).EditFlag = CEnumDefine.EEditFlag.OnError
                         End If
                         intEditIndex = j + 1
                         intPasteCount += 1
@@ -688,10 +688,10 @@ Namespace Utility
             ' and 1 pending delete give 6.
             For Each objAbbr As DataObjectV401.Device.Address.CAbbr In objAbbrCollection
                 Select Case objAbbr.EditFlag
-                    Case CEnumDefine.EEditFlag.None _
-                    , CEnumDefine.EEditFlag.eAdd _
-                    , CEnumDefine.EEditFlag.eDelete _
-                    , CEnumDefine.EEditFlag.eEdit
+                    Case CEnumDefine.EEditFlag.Registered _
+                    , CEnumDefine.EEditFlag.Appended _
+                    , CEnumDefine.EEditFlag.Deleted _
+                    , CEnumDefine.EEditFlag.Modified
                         intEmptyCount += 1
                 End Select
             Next

@@ -92,9 +92,9 @@ Namespace Utility
                 Select Case objGroupAbbr.EditFlag
                     ' Only these three flags count as entries; Deleted, AddDeleted and every other
                     ' flag count as empty.
-                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEdit,
-                        DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edited,
-                        DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Added
+                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified,
+                        DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered,
+                        DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
                         'if EditFlag = NoEdit or Edited or Add is entry data, add to intEntryCount
                         intEntryCount += 1
                     Case Else
@@ -167,7 +167,7 @@ Namespace Utility
                             ' no members is reset to defaults and marked deleted: an Added group
                             ' becomes AddDeleted, and any other becomes Deleted.
                             If .AbbrNoList.Count > 0 Then
-                                .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEdit
+                                .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                             Else
                                 ' The flag is read before SetDefault(False) so the branch below
                                 ' decides by the state the group had before the reset.
@@ -177,8 +177,8 @@ Namespace Utility
                                 .SetDefault(False)
 
                                 Select Case tmpEdited
-                                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Added
-                                        .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.AddDeleted
+                                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                                        .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                                     Case Else
                                         .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
 
@@ -310,7 +310,7 @@ Namespace Utility
                                                    ByVal objParameterInfo As GUI.CParameterInfo) As System.Windows.Forms.DialogResult
 
             'if item has been delete, no popup message when item is set to SendGroup
-            If (objEditGroupAbbr.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.AddDeleted) Then
+            If (objEditGroupAbbr.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered) Then
                 Return DialogResult.OK
             End If
 
@@ -357,15 +357,15 @@ Namespace Utility
                 ' AddDeleted. Any other flag is left as it is, but the data is still reset and
                 ' unlinked from program keys.
                 Select Case .EditFlag
-                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEdit,
-                        DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edited
+                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified,
+                        DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
 
                         .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
-                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Added
-                        .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.AddDeleted
-                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.AddEdited,
-                        DataObjectV401.Device.Common.CEnumDefine.EEditFlag.ErrorEdited
-                        .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.AddDeleted
+                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                        .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError,
+                        DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                        .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
 
                 'reset: in case Deleted, default data will be set

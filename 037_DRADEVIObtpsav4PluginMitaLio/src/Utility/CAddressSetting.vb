@@ -67,11 +67,11 @@ Namespace Utility
                         If objAbbrOriginalCollection(nCount).IsEntry Then
                             ' The original held an entry at this position, so the cleared item
                             ' must overwrite it.
-                            .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eUpdate
+                            .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                         Else
                             ' The original had no entry here, so the cleared item is sent as a new
                             ' one.
-                            .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNew
+                            .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
                         End If
 
                     ' Items that are neither in error nor entries are not reset, and their
@@ -89,10 +89,10 @@ Namespace Utility
                             ' An entry never edited before is marked new. Any other flag becomes
                             ' eUpdate.
                             Case CEnumDefine.EEditFlag.eNone
-                                .EditFlag = CEnumDefine.EEditFlag.eNew
+                                .EditFlag = CEnumDefine.EEditFlag.Appended
 
                             Case Else
-                                .EditFlag = CEnumDefine.EEditFlag.eUpdate
+                                .EditFlag = CEnumDefine.EEditFlag.Modified
                         End Select
                     End If
                 End With
@@ -132,9 +132,9 @@ Namespace Utility
                         '*   edit flag
                         '***************************************************************************
                         If objGroupAbbrOriginalCollection(nCount).IsEntry Then
-                            .EditFlag = CEnumDefine.EEditFlag.eUpdate
+                            .EditFlag = CEnumDefine.EEditFlag.Modified
                         Else
-                            .EditFlag = CEnumDefine.EEditFlag.eNew
+                            .EditFlag = CEnumDefine.EEditFlag.Appended
                         End If
 
                     ' Entry items are marked from their own EditFlag. Non-entry items are left
@@ -150,10 +150,10 @@ Namespace Utility
                         '***************************************************************************
                         Select Case .EditFlag
                             Case CEnumDefine.EEditFlag.eNone
-                                .EditFlag = CEnumDefine.EEditFlag.eNew
+                                .EditFlag = CEnumDefine.EEditFlag.Appended
 
                             Case Else
-                                .EditFlag = CEnumDefine.EEditFlag.eUpdate
+                                .EditFlag = CEnumDefine.EEditFlag.Modified
                         End Select
                     End If
                 End With
@@ -193,9 +193,9 @@ Namespace Utility
                         '*   edit flag
                         '***************************************************************************
                         If objProgramKeyOriginalCollection(nCount).IsEntry Then
-                            .EditFlag = CEnumDefine.EEditFlag.eUpdate
+                            .EditFlag = CEnumDefine.EEditFlag.Modified
                         Else
-                            .EditFlag = CEnumDefine.EEditFlag.eNew
+                            .EditFlag = CEnumDefine.EEditFlag.Appended
                         End If
 
                     ' Entry items are marked from their own EditFlag. Non-entry items are left
@@ -211,10 +211,10 @@ Namespace Utility
                         '***************************************************************************
                         Select Case .EditFlag
                             Case CEnumDefine.EEditFlag.eNone
-                                .EditFlag = CEnumDefine.EEditFlag.eNew
+                                .EditFlag = CEnumDefine.EEditFlag.Appended
 
                             Case Else
-                                .EditFlag = CEnumDefine.EEditFlag.eUpdate
+                                .EditFlag = CEnumDefine.EEditFlag.Modified
                         End Select
                     End If
                 End With

@@ -172,7 +172,7 @@ Namespace Utility
                 ' The duplicate check runs only after the constraint check passes, so one call
                 ' reports at most one of the two errors. A duplicate also points the shared error
                 ' item at the server name field.
-                objAuthenticationServerInfo.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Error_Duplicate
+                objAuthenticationServerInfo.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 strErrorResource = "ValidateError_ServerNameDuplicated"
                 Define.Validater.ErrorItem_AUTH_SETTING_AUTHENTICATION_SERVER_INFO = Constant.Fixed.AUTH_SETTING_AUTHENTICATION_SERVER_INFO.ServerName
                 Return False
@@ -202,7 +202,7 @@ Namespace Utility
                         If Validator(.Item(m_intListIndex), m_intListIndex, objAuthenticationServerInfoList, m_strErrorResource) = False Then
                             ' Every failure ends as Error_Validate here, including a duplicate
                             ' that Validator had just marked Error_Duplicate.
-                            .Item(m_intListIndex).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Error_Validate
+                            .Item(m_intListIndex).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
                         End If
                     End If
                 Next

@@ -89,7 +89,7 @@ Namespace Utility
             If SecurityValidator(objAuthSetting, objSecurity, strSecurityErrorResourceList, objSecurityErrorItemList) = False Then
                 ' On a security failure strErrorResource stays empty. The messages are in
                 ' strSecurityErrorResourceList, paired by index with objSecurityErrorItemList.
-                objAuthSetting.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Error_Validate
+                objAuthSetting.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
                 Return False
             End If
 

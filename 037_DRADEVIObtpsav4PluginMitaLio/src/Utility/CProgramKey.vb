@@ -164,7 +164,7 @@ Public Class CProgramKey
                     ' imported data. A failing key gets the error flag. A passing key keeps its
                     ' current flag, so an earlier error flag is not cleared here.
                     If Not Validator(objProgramKey, res, sUseBoxID, False, devDate) Then
-                        .EditFlag = EEditFlag.error
+                        .EditFlag = EEditFlag.OnError
                     End If
                 End If
             End With
@@ -187,7 +187,7 @@ Public Class CProgramKey
                 Select Case .EditFlag
                     ' Only empty, modify and register count as entries. Error, delete, delmod,
                     ' paste and any other flag fall into the empty count.
-                    Case EEditFlag.empty, EEditFlag.modify, EEditFlag.register
+                    Case EEditFlag.Modified, EEditFlag.Appended, EEditFlag.Registered
                         intEntryCount += 1
                 End Select
 
@@ -288,10 +288,10 @@ Public Class CProgramKey
                             ' point straight at this number are reset. Group-abbr keys whose group
                             ' contains the number are left alone.
                             Select Case Flag
-                                Case EEditFlag.modify
-                                    .EditFlag = EEditFlag.delmod
+                                Case EEditFlag.Appended
+                                    .EditFlag = EEditFlag.NotRegistered
                                 Case Else
-                                    .EditFlag = EEditFlag.delete
+                                    .EditFlag = EEditFlag.Deleted
                             End Select
                         End If
                     End If
@@ -372,10 +372,10 @@ Public Class CProgramKey
                             Dim Flag As EEditFlag = .EditFlag
                             .SetDefault(False)
                             Select Case Flag
-                                Case EEditFlag.modify
-                                    .EditFlag = EEditFlag.delmod
+                                Case EEditFlag.Appended
+                                    .EditFlag = EEditFlag.NotRegistered
                                 Case Else
-                                    .EditFlag = EEditFlag.delete
+                                    .EditFlag = EEditFlag.Deleted
                             End Select
                         End If
                     End If
@@ -2216,12 +2216,12 @@ Public Class CProgramKey
             ' Empty and register become delete; modify, paste and error become delmod. A key
             ' already flagged delete or delmod keeps its flag but is still reset below.
             Select Case .EditFlag
-                Case EEditFlag.empty, EEditFlag.register
-                    .EditFlag = EEditFlag.delete
-                Case EEditFlag.modify
-                    .EditFlag = EEditFlag.delmod
-                Case EEditFlag.paste, EEditFlag.error
-                    .EditFlag = EEditFlag.delmod
+                Case EEditFlag.Modified, EEditFlag.Registered
+                    .EditFlag = EEditFlag.Deleted
+                Case EEditFlag.Appended
+                    .EditFlag = EEditFlag.NotRegistered
+                Case EEditFlag.OnErrorDuplicate, EEditFlag.OnError
+                    .EditFlag = EEditFlag.NotRegistered
             End Select
             ' The name is blanked before SettingDefault because SettingDefault writes back
             ' whatever name it finds. Without this step the deleted slot would keep its old name.

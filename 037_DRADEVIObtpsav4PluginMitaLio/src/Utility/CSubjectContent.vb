@@ -77,7 +77,7 @@ Namespace Utility
                 ' nothing.
                 If objPageNameList.Item(idx).IsEntry = True Then
                     If Validator(objPageNameList.Item(idx), strErrorResource) = False Then
-                        objPageNameList.Item(idx).EditFlag = EEditFlag.E_ERROR
+                        objPageNameList.Item(idx).EditFlag = EEditFlag.OnError
                     End If
                 End If
             Next

@@ -38,7 +38,7 @@ Namespace Utility
             ''Check[Limit]
             '***********
             If Not Define.Validater.Execute(objAuthSetting, objTrackInfo.TrackSetting) Then
-                objTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.ERROR_STATUS
+                objTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.OnError
                 strErrorResource = CValidateError.ToResource(Define.Validater.ErrorStatus, Define.Validater.ErrorFormatPatternValue)
                 Return False
             End If
@@ -50,7 +50,7 @@ Namespace Utility
                 ' The failing field is recorded in the shared Validater state, not on
                 ' objTrackInfo.
                 Define.Validater.ErrorItem_TRACK_SETTING = Define.Constant.Fixed.TRACK_SETTING.TrackPassword
-                objTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.ERROR_STATUS
+                objTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.OnError
                 strErrorResource = "Error_PasswordAgreement"
                 Return False
             End If
@@ -61,7 +61,7 @@ Namespace Utility
             If IsDuplicate(objTrackInfo, intListIndex, objTrackCollection, objAuthSetting.TrackMode.TrackType) Then
                 ' Duplicates get ERR_DUPLICATE, not ERROR_STATUS, so they stay distinguishable
                 ' from limit and password failures.
-                objTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.ERR_DUPLICATE
+                objTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 ' In password track mode the password is the key compared for duplicates. In every
                 ' other mode the name is compared.
                 If objAuthSetting.TrackMode.TrackType = "Password" Then
@@ -86,7 +86,7 @@ Namespace Utility
                     ' Only entries flagged ENTRY are reset and validated. The other entries still
                     ' advance intIndex, so each entry's own position stays excluded from the
                     ' duplicate search.
-                    If .EditFlag = Common.CEnumDefine.EEditFlag.ENTRY Then
+                    If .EditFlag = Common.CEnumDefine.EEditFlag.Appended Then
                         ' objTrackInfoを編集している
                         ' Limit値に初期値を格納
                         If objTrackInfo IsNot Nothing Then
@@ -126,14 +126,14 @@ Namespace Utility
                         If Validator(objAuthSetting, objSecurity, .Item(intNo), intIndex, objTrackCollection, strErrorResource) Then
                             ' コレクションの数がオラジナルよりも多ければ、新規で追加されたもの
                             If intIndex > objOriginalTrackCollection.Count - 1 Then
-                                .Item(intNo).EditFlag = Common.CEnumDefine.EEditFlag.ENTRY
+                                .Item(intNo).EditFlag = Common.CEnumDefine.EEditFlag.Appended
                             ' Only rows that passed Validator reach this point. A row equal to the
                             ' original at the same position is UN_TOUCH, and any other row is
                             ' EDIT_END. Rows that failed keep the error flag Validator set.
                             ElseIf .Item(intNo).Equals(objOriginalTrackCollection(intIndex)) Then
-                                .Item(intNo).EditFlag = Common.CEnumDefine.EEditFlag.UN_TOUCH
+                                .Item(intNo).EditFlag = Common.CEnumDefine.EEditFlag.Registered
                             Else
-                                .Item(intNo).EditFlag = Common.CEnumDefine.EEditFlag.EDIT_END
+                                .Item(intNo).EditFlag = Common.CEnumDefine.EEditFlag.Modified
                             End If
                         End If
                     End If
@@ -268,7 +268,7 @@ Namespace Utility
                 ' Ph9データ格納領域の設定
                 Dim objTrack As New UserAuth.CTrackInfo
                 ' Each converted entry is marked ENTRY so it counts as a new entry.
-                objTrack.EditFlag = Common.CEnumDefine.EEditFlag.ENTRY
+                objTrack.EditFlag = Common.CEnumDefine.EEditFlag.Appended
 
                 ' Ph9データフィールド格納領域取得
                 ' Ph9データからPh10データへの変換
@@ -315,7 +315,7 @@ Namespace Utility
             For intCnt As Integer = 0 To objFromData.Count - 1
 
                 ' EntryモードはNEWなので1
-                objFromData(intCnt).EditFlag = Common.CEnumDefine.EEditFlag.ENTRY  '2012/02/29 Ph10 修正 Start - End
+                objFromData(intCnt).EditFlag = Common.CEnumDefine.EEditFlag.Appended  '2012/02/29 Ph10 修正 Start - End
 
                 ' 初期設定が必要であれば△
                 If blnDoEnableInit Then

@@ -69,7 +69,7 @@ Namespace Utility
 
             '項目にフォーマットエラーがある場合
             If MitaLio.Define.Validater.Execute(objUserInfo.AuthUserSetting) = False Then
-                objUserInfo.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.EError
+                objUserInfo.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
                 strErrorResource = CValidateError.ToResource( _
                     MitaLio.Define.Validater.ErrorStatus, _
                     MitaLio.Define.Validater.ErrorFormatPatternValue)
@@ -81,7 +81,7 @@ Namespace Utility
             If objAuthSetting.AuthMode.IsAuthTypeServer = False Then
                 If SecurityValidator(objUserInfo, objSecurity) = False Then
                     MitaLio.Define.Validater.ErrorItem_AUTH_USER_SETTING = Define.Constant.Fixed.AUTH_USER_SETTING.Password
-                    objUserInfo.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.EError
+                    objUserInfo.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
                     strErrorResource = "Error_PasswordAgreement"
                     Return False
                 End If
@@ -101,7 +101,7 @@ Namespace Utility
                         End If
                     Next
                     If blnTrackName = False Then
-                        objUserInfo.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.EError
+                        objUserInfo.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
                         strErrorResource = "ValidateError_TrackNameNoEntry"
                         Return False
                     End If
@@ -136,7 +136,7 @@ Namespace Utility
                 ' BinarySearch returns a negative number when the name is absent. Any result of 0
                 ' or more means another local user already has this name.
                 If intIndex > -1 Then
-                    objUserInfo.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.EDuplicate
+                    objUserInfo.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     strErrorResource = "ValidateError_UserNameDuplicated"
                     Return False
                 End If
@@ -243,7 +243,7 @@ Namespace Utility
         ''' <param name="objDeviceInfo"></param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Shared Function IsVisibleTrackSetting(ByVal objDeviceInfo As CDevice) As Boolean
+        Public Shared Function IsVisibleTrackSetting(ByVal objDeviceInfo As DataObjectV401.CDevice) As Boolean
             ' Returns True only when tracking with authentication is on and the track collection
             ' exists. Callers check this before passing TrackCollection to GetTrackName, which
             ' iterates it.
@@ -284,7 +284,7 @@ Namespace Utility
 
             For Each objUserInfo As CUserInfo In objUserCollection
                 With objUserInfo
-                    If .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.ENew Then
+                    If .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended Then
 
                         If objUserInfo Is Nothing = False Then
                             ' Limits that are switched off are set to "0" first, so Validator sees
@@ -378,7 +378,7 @@ Namespace Utility
                         InitLimitValue(.Item(IndexCount).AuthUserSetting)
                     End If
 
-                    If .Item(IndexCount).EditFlag <> Common.CEnumDefine.EEditFlag.EDelete Then
+                    If .Item(IndexCount).EditFlag <> Common.CEnumDefine.EEditFlag.Deleted Then
                         blnResult = Validator(.Item(IndexCount) _
                                    , objSecurity _
                                    , objAuthSetting _
@@ -392,16 +392,16 @@ Namespace Utility
                         If blnResult Then
                             '正常時編集している場合は新規に編集中
                             If IndexCount > objOriginalUserCollection.Count - 1 Then
-                                .Item(IndexCount).EditFlag = Common.CEnumDefine.EEditFlag.ENew
+                                .Item(IndexCount).EditFlag = Common.CEnumDefine.EEditFlag.Appended
 
                             ' An entry equal to the original at the same index gets ENone, and any
                             ' other passing entry gets EEdited. This relies on both lists keeping
                             ' the same order.
                             ElseIf .Item(IndexCount).Equals(objOriginalUserCollection.Item(IndexCount)) Then
                                 'オブジェクトの中身まで同一だった場合
-                                .Item(IndexCount).EditFlag = Common.CEnumDefine.EEditFlag.ENone
+                                .Item(IndexCount).EditFlag = Common.CEnumDefine.EEditFlag.Registered
                             Else
-                                .Item(IndexCount).EditFlag = Common.CEnumDefine.EEditFlag.EEdited
+                                .Item(IndexCount).EditFlag = Common.CEnumDefine.EEditFlag.Modified
                             End If
                         End If
                     End If
@@ -536,14 +536,14 @@ Namespace Utility
         Public Shared Function AuthUser(ByVal objFromData As CUserInfoCollection _
                                         , ByVal objToData As CUserInfoCollection _
                                         , ByVal blnDoEnableInit As Boolean _
-                                        , ByVal objDeviceInfo As CDevice) As Integer
+                                        , ByVal objDeviceInfo As DataObjectV401.CDevice) As Integer
             Dim intAdded As Integer = 0
             Dim objTypeCounter As CTypeCounter
 
             For IndexCount As Integer = 0 To objFromData.Count - 1
 
                 '編集フラグの初期化
-                objFromData.Item(IndexCount).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.ENew
+                objFromData.Item(IndexCount).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
 
                 '参照権限グループ　初期化
                 InitReferGroupList(objFromData.Item(IndexCount))
@@ -706,7 +706,7 @@ Namespace Utility
 
         Public Shared Function GetPasteEnableData(ByVal objClipDeviceManagementInfo As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo _
                                                  , ByVal objClipUserCollection As CUserInfoCollection _
-                                                 , ByVal objMyDeviceInfo As CDevice _
+                                                 , ByVal objMyDeviceInfo As DataObjectV401.CDevice _
                                                  , ByVal objMyDeviceManagementInfo As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo) As CUserInfoCollection
             ' Returns new entries built from the clipboard for every user whose name and card do
             ' not collide with users already on this device. Colliding users are left out without

@@ -6,7 +6,6 @@ Namespace My.Resources
     
     Friend Module Resources
         
-        Private resourceCulture As Global.System.Globalization.CultureInfo
         
         '''<summary>
         '''  ローカライズされた文字列を検索します。

@@ -116,9 +116,9 @@ Public Class MfpPageNameSetting
 
         With objPageNameSetting
             Select Case .EditFlag
-                Case EEditFlag.NoEntry
+                Case EEditFlag.NotRegistered
                     intImageIndex = IMAGE_INDEX_NO_ENTRY
-                Case EEditFlag.Delete
+                Case EEditFlag.Deleted
                     intImageIndex = IMAGE_INDEX_DELETE
 
                 Case Else
@@ -231,7 +231,7 @@ Public Class MfpPageNameSetting
     ''' <summary>
     ''' The default property makes Me(i) index the device's working page-name list.
     ''' </summary>
-    Default Private Property [GetObject](ByVal intObjectIndex As Integer) As CProgramPageName
+    Private Property [GetObject](ByVal intObjectIndex As Integer) As CProgramPageName
         Get
             Return m_DeviceInfo.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(intObjectIndex)
         End Get
@@ -359,12 +359,12 @@ Public Class MfpPageNameSetting
                 ' added or edited in this session return to NoEntry. Delete and NoEntry rows keep
                 ' their flag.
                 Select Case ppName.EditFlag
-                    Case EEditFlag.None, EEditFlag.Modify
-                        ppName.EditFlag = EEditFlag.Delete
-                    Case EEditFlag.Add
-                        ppName.EditFlag = EEditFlag.NoEntry
-                    Case EEditFlag.Edit, EEditFlag.EditAdd
-                        ppName.EditFlag = EEditFlag.NoEntry
+                    Case EEditFlag.Registered, EEditFlag.Modified
+                        ppName.EditFlag = EEditFlag.Deleted
+                    Case EEditFlag.Appended
+                        ppName.EditFlag = EEditFlag.NotRegistered
+                    Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
+                        ppName.EditFlag = EEditFlag.NotRegistered
                 End Select
 
                 ppName.SetDefault(False)
@@ -425,10 +425,10 @@ Public Class MfpPageNameSetting
                 If Not fmlReg.EditPageName(intEditIndex).Name.Equals(GetOriginalInfo(intEditIndex).Name) Then
                     'オリジナルの編集フラグの値によって変更する
                     Select Case originalFlag
-                        Case EEditFlag.Modify
-                            targetItem.EditFlag = EEditFlag.None
-                        Case EEditFlag.NoEntry
-                            targetItem.EditFlag = EEditFlag.Add
+                        Case EEditFlag.Modified
+                            targetItem.EditFlag = EEditFlag.Registered
+                        Case EEditFlag.NotRegistered
+                            targetItem.EditFlag = EEditFlag.Appended
                     End Select
                 Else
                     '''' オリジナルと比較して同じならオリジナルの状態に戻す.

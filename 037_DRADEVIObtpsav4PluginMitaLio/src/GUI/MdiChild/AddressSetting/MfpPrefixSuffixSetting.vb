@@ -67,10 +67,10 @@ Public Class MfpPrefixSuffixSetting
             Dim E1 As DataObjectV401.Device.Common.CEnumDefine.EEditFlag
             Dim scan As DataObjectV401.Device.AdminSetting.Permanent.CScan
             scan = Me.m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan
-            If scan.PrefixSettingList(intIndex).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoEntry And scan.SuffixSettingList(intIndex).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoEntry Then
-                E1 = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoEntry
+            If scan.PrefixSettingList(intIndex).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered And scan.SuffixSettingList(intIndex).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
+                E1 = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Else
-                E1 = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoChange
+                E1 = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
             End If
             scan = Nothing
             Return E1
@@ -85,22 +85,22 @@ Public Class MfpPrefixSuffixSetting
     Private Property EditFlagData(ByVal intIndex As Integer) As DataObjectV401.Device.Common.CEnumDefine.EEditFlag
         Get
             With Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan
-                If .PrefixSettingList(intIndex).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoEntry And _
-                    .SuffixSettingList(intIndex).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoEntry Then
+                If .PrefixSettingList(intIndex).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered And _
+                    .SuffixSettingList(intIndex).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
 
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoEntry
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End If
 
-                If .PrefixSettingList(intIndex).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoChange And _
-                    .SuffixSettingList(intIndex).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoEntry Then
+                If .PrefixSettingList(intIndex).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered And _
+                    .SuffixSettingList(intIndex).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
 
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoChange
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
 
-                If .PrefixSettingList(intIndex).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoEntry And _
-                    .SuffixSettingList(intIndex).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoChange Then
+                If .PrefixSettingList(intIndex).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered And _
+                    .SuffixSettingList(intIndex).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered Then
 
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoChange
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
 
                 Return .PrefixSettingList(intIndex).EditFlag
@@ -173,13 +173,13 @@ Public Class MfpPrefixSuffixSetting
         Dim intImageIndex As Integer = IMAGE_INDEX_NO_ENTRY
 
         Select Case EditFlagData(intIndex)
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoEntry
+            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 intImageIndex = IMAGE_INDEX_NO_ENTRY
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eDelete
+            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
                 intImageIndex = IMAGE_INDEX_DELETE
             ' eNoSupport shares the no-entry image; eNoChange, eUpdate, eAdd and eInvalid fall to
             ' the registered image.
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoSupport
+            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
                 intImageIndex = IMAGE_INDEX_NO_ENTRY
 
             Case Else
@@ -283,8 +283,8 @@ Public Class MfpPrefixSuffixSetting
                     ' With one row, delete is offered unless the merged status is already eDelete
                     ' or eNoEntry.
                     Select Case EditFlagData(index) ' 2008/10/17 .Tag
-                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eDelete, _
-                             DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoEntry
+                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                             DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             SetEnabledDeleteButton(False)
                         Case Else
                             SetEnabledDeleteButton(True)
@@ -344,13 +344,13 @@ Public Class MfpPrefixSuffixSetting
                 ' back to eNoEntry. A row already eDelete or eNoEntry keeps its flag, but its text
                 ' is still cleared below.
                 Select Case EditFlagData(index)
-                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eUpdate, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoChange
-                        EditFlagData(index) = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eDelete
-                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eAdd
-                        EditFlagData(index) = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoEntry
-                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoSupport, _
-                        DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eInvalid
-                        EditFlagData(index) = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoEntry
+                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                        EditFlagData(index) = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                        EditFlagData(index) = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError, _
+                        DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                        EditFlagData(index) = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
                 Me.PrefixData(index) = ""
                 Me.SuffixData(index) = ""
@@ -392,10 +392,10 @@ Public Class MfpPrefixSuffixSetting
                     ' OriginalEditFlagData only ever returns eNoEntry or eNoChange, so the empty
                     ' Case Else is never reached.
                     Select Case originalEditFlag
-                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoChange
-                            Me.EditFlagData(index) = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eUpdate
-                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoEntry
-                            Me.EditFlagData(index) = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eAdd
+                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                            Me.EditFlagData(index) = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                            Me.EditFlagData(index) = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
                         Case Else
                     End Select
                 End If
@@ -434,10 +434,10 @@ Public Class MfpPrefixSuffixSetting
                 idx = .SelectedItems(i).Index
                 AddressData = Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(idx)
                 With AddressData
-                    If .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eUpdate Or _
-                       .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoSupport Or _
-                       .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNoChange Or _
-                       .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eAdd Then
+                    If .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified Or _
+                       .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError Or _
+                       .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered Or _
+                       .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended Then
                         Return True
                     End If
                 End With

@@ -144,7 +144,7 @@ Public Class MfpTextSetting
 
         With objContentSetting
             Select Case .EditFlag
-                Case EEditFlag.Empty
+                Case EEditFlag.NotRegistered
                     intImageIndex = IMAGE_INDEX_NO_ENTRY
                 Case EEditFlag.Deleted
                     intImageIndex = IMAGE_INDEX_DELETE
@@ -489,10 +489,10 @@ Public Class MfpTextSetting
                 ' Entries never sent return to Empty. Empty and Deleted entries keep their flag.
                 Case EEditFlag.Modified, EEditFlag.Registered
                     objItem.EditFlag = EEditFlag.Deleted
-                Case EEditFlag.Added
-                    objItem.EditFlag = EEditFlag.Empty
-                Case EEditFlag.UnRegistered, EEditFlag.UnModified
-                    objItem.EditFlag = EEditFlag.Empty
+                Case EEditFlag.Appended
+                    objItem.EditFlag = EEditFlag.NotRegistered
+                Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
+                    objItem.EditFlag = EEditFlag.NotRegistered
             End Select
 
             'デフォルトを無効に
@@ -592,8 +592,8 @@ Public Class MfpTextSetting
                 Select Case editFlag
                     Case EEditFlag.Registered
                         objContentSetting.EditFlag = EEditFlag.Modified
-                    Case EEditFlag.Empty
-                        objContentSetting.EditFlag = EEditFlag.Added
+                    Case EEditFlag.NotRegistered
+                        objContentSetting.EditFlag = EEditFlag.Appended
                 End Select
             End If
             objContentSetting.Content = objFrm.EditScan.ContentSettingList(intIndex).Content

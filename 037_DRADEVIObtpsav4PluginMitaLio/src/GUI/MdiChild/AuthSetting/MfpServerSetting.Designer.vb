@@ -1,6 +1,6 @@
 Namespace GUI.MdiChild.AuthSetting
 Partial Class MfpServerSetting
-    Inherits DRADEVIO.bt.psa.v4.Plugin.MitaLio.GUI.MdiChild.AuthSetting.AbstractMfpView
+    Inherits DRADEVIO.bt.psa.v4.Plugin.MitaLio.GUI.MdiChild.AbstractMfpView
 
     'Control はコンポーネント一覧をクリーンアップするために dispose をオーバーライドします。
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

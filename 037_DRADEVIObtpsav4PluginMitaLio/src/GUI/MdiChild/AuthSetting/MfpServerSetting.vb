@@ -278,7 +278,7 @@ Public Class MfpServerSetting
     ''' <paramname="intObjectIndex">対象のインデックス</paramname>
     ''' <returns>CAuthenticationServerInfo</returns>
     ''' <remarks></remarks>
-    Private Default Property [GetObject](ByVal intObjectIndex As Integer) _
+    Private Property [GetObject](ByVal intObjectIndex As Integer) _
                                             As CAuthenticationServerInfo
         Get
             ' intObjectIndex is the Tag of a row, which is the zero-based list position.
@@ -619,12 +619,12 @@ Public Class MfpServerSetting
                 ' Undo. Other flags, such as Delete and Undo, stay as they are, so deleting a row
                 ' twice changes nothing.
                 Select Case objAuthenticationSn.EditFlag
-                    Case EEditFlag.Norma, EEditFlag.Modify
-                        objAuthenticationSn.EditFlag = EEditFlag.Delete
-                    Case EEditFlag.Add
-                        objAuthenticationSn.EditFlag = EEditFlag.Undo
-                    Case EEditFlag.NoEntry, EEditFlag.Cleared
-                        objAuthenticationSn.EditFlag = EEditFlag.Undo
+                    Case EEditFlag.Registered, EEditFlag.Modified
+                        objAuthenticationSn.EditFlag = EEditFlag.Deleted
+                    Case EEditFlag.Appended
+                        objAuthenticationSn.EditFlag = EEditFlag.NotRegistered
+                    Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
+                        objAuthenticationSn.EditFlag = EEditFlag.NotRegistered
                     Case Else
                         'なにもしない
                 End Select
@@ -738,19 +738,19 @@ Public Class MfpServerSetting
         For intIndex As Integer = 0 To objServerSetting.AuthenticationServerInfoList.Count - 1
             With objServerSetting.AuthenticationServerInfoList(intIndex)
                 Select Case .EditFlag
-                    Case EEditFlag.Add
-                    Case EEditFlag.Modify
+                    Case EEditFlag.Appended
+                    Case EEditFlag.Modified
                         If (intIndex = intDefaultStartPriorityIndex) Or (intIndex = intDefaultendPriorityIndex) Then
-                            .EditFlag = EEditFlag.Norma
+                            .EditFlag = EEditFlag.Registered
                         End If
-                    Case EEditFlag.Norma
+                    Case EEditFlag.Registered
                         If intDefaultStartPriorityIndex = intDefaultendPriorityIndex Then
                             If objServerSetting.AuthenticationServerInfoList(intIndex).Equals(objOriginalServerSetting.AuthenticationServerInfoList(intIndex)) Then
-                                .EditFlag = EEditFlag.Modify
+                                .EditFlag = EEditFlag.Modified
                             End If
                         ElseIf Not intIndex = intDefaultStartPriorityIndex And Not intIndex = intDefaultendPriorityIndex Then
                             If objServerSetting.AuthenticationServerInfoList(intIndex).Equals(objOriginalServerSetting.AuthenticationServerInfoList(intIndex)) Then
-                                .EditFlag = EEditFlag.Modify
+                                .EditFlag = EEditFlag.Modified
                             End If
                         End If
                 End Select
@@ -774,7 +774,7 @@ Public Class MfpServerSetting
         ' For rows marked Delete or Undo, a server type is chosen first, starting from
         ' ActiveDirectory. Cancelling leaves before any edit form is made.
         Select Case GetObject(intData).EditFlag
-            Case EEditFlag.Delete, EEditFlag.Undo
+            Case EEditFlag.Deleted, EEditFlag.NotRegistered
 
                 Try
                     frmselectMode.AuthServerType = "ActiveDirectory"
@@ -985,11 +985,11 @@ Public Class MfpServerSetting
         ' Otherwise an original Modify becomes Norma and an original Undo becomes Add. Any other
         ' flag stays as it is on the edited object.
         Select Case intEditFlag
-            Case EEditFlag.Modify
-                objAuthenticationServerInfo.EditFlag = EEditFlag.Norma
+            Case EEditFlag.Modified
+                objAuthenticationServerInfo.EditFlag = EEditFlag.Registered
 
-            Case EEditFlag.Undo
-                objAuthenticationServerInfo.EditFlag = EEditFlag.Add
+            Case EEditFlag.NotRegistered
+                objAuthenticationServerInfo.EditFlag = EEditFlag.Appended
         End Select
 
         Me.GetObject(intObjectIndex) = objAuthenticationServerInfo

@@ -1,6 +1,6 @@
 Namespace GUI.MdiChild.AuthSetting
 Partial Class MfpTrackSetting
-    Inherits DRADEVIO.bt.psa.v4.Plugin.MitaLio.GUI.MdiChild.AuthSetting.AbstractMfpView
+    Inherits DRADEVIO.bt.psa.v4.Plugin.MitaLio.GUI.MdiChild.AbstractMfpView
 
     Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
         If disposing AndAlso components IsNot Nothing Then

@@ -30,7 +30,7 @@ Namespace GUI.MdiChild.AuthSetting
 ''' </summary>
 ''' <remarks></remarks>
 Partial Public Class MfpTrackSetting
-    Inherits DRADEVIO.bt.psa.v4.Plugin.MitaLio.GUI.MdiChild.AuthSetting.AbstractMfpView
+    Inherits DRADEVIO.bt.psa.v4.Plugin.MitaLio.GUI.MdiChild.AbstractMfpView
 
 #Region " その他定数定義 "
 #End Region
@@ -411,7 +411,7 @@ ContinueForEach:   '---> 2008.06.06 データを部分的にチェックしな�
                         m_DeviceInfo, True)
 
                 objTrackInfo.IsDisplayValue = False
-                objTrackInfo.EditFlag = EEditFlag.Append
+                objTrackInfo.EditFlag = EEditFlag.Appended
                 With dlgExec
                     ' The new row's index is the current row count, one past the last row.
                     .ListIndex = lstTrack.Items.Count
@@ -421,7 +421,7 @@ ContinueForEach:   '---> 2008.06.06 データを部分的にチェックしな�
                     .OriginalTrackInfo = objTrackInfo.Copy
                     .TrackBoxCount = 0
                     If .ShowDialog() = DialogResult.OK Then
-                        .EditTrackInfo.EditFlag = EEditFlag.AppendED
+                        .EditTrackInfo.EditFlag = EEditFlag.Appended
                         .EditTrackInfo.IsDisplayValue = True
                         m_DeviceInfo.DeviceData.Authentication.TrackCollection.Add(.EditTrackInfo)
 
@@ -586,7 +586,7 @@ ContinueForEach:   '---> 2008.06.06 データを部分的にチェックしな�
 
                 ' An entry that fails validation is flagged Error_Item and keeps that flag. The
                 ' Append/Edit flag is not worked out for it.
-                objList.EditFlag = EEditFlag.Error_Item
+                objList.EditFlag = EEditFlag.OnError
                 Continue For
             End If
 
@@ -596,12 +596,12 @@ ContinueForEach:   '---> 2008.06.06 データを部分的にチェックしな�
             ' add. Otherwise the flag is Edit when the entry matches its original and EditED when
             ' it differs.
             If intObjectIndex + 1 > GetOriginalCollection.Count Then
-                objList.EditFlag = EEditFlag.AppendED
+                objList.EditFlag = EEditFlag.Appended
             Else
                 If objList.Equals(GetOriginalInfo(intObjectIndex)) Then
-                    objList.EditFlag = EEditFlag.Edit
+                    objList.EditFlag = EEditFlag.Registered
                 Else
-                    objList.EditFlag = EEditFlag.EditED
+                    objList.EditFlag = EEditFlag.Modified
                 End If
             End If
 
@@ -718,7 +718,7 @@ ContinueForEach:   '---> 2008.06.06 データを部分的にチェックしな�
             If GetObject(intSidx).IsError Then
                 objOriginal = New CTrackInfo
                 objOriginal.SetDefault()
-            ElseIf GetObject(intSidx).EditFlag = EEditFlag.Append Then
+            ElseIf GetObject(intSidx).EditFlag = EEditFlag.Appended Then
                 ' Append の場合もデフォルト情報をセットする (2011/01/20)
                 objOriginal = New CTrackInfo
                 objOriginal.SetDefault()
@@ -735,12 +735,12 @@ ContinueForEach:   '---> 2008.06.06 データを部分的にチェックしな�
             If .ShowDialog() = DialogResult.OK Then
                 '要素数がコレクションの数とオリジナルコレクションの数より大きいときは 追加とする
                 If intSidx + 1 > GetOriginalCollection.Count Then
-                    .EditTrackInfo.EditFlag = EEditFlag.AppendED
+                    .EditTrackInfo.EditFlag = EEditFlag.Appended
                 Else
                     If .EditTrackInfo.Equals(GetOriginalInfo(intSidx)) Then
-                        .EditTrackInfo.EditFlag = EEditFlag.Edit
+                        .EditTrackInfo.EditFlag = EEditFlag.Registered
                     Else
-                        .EditTrackInfo.EditFlag = EEditFlag.EditED
+                        .EditTrackInfo.EditFlag = EEditFlag.Modified
                     End If
                 End If
                 ' printCtl[CTT04437] 修正
@@ -872,7 +872,7 @@ ContinueForEach:   '---> 2008.06.06 データを部分的にチェックしな�
                         lstTrack.Items(intListIndex).Remove()
                     Else
                         'Edit, NoEditの時は　Deleteにする
-                        .EditFlag = EEditFlag.Delete
+                        .EditFlag = EEditFlag.Deleted
                         .TrackSetting.TrackID = strKey
                     End If
 
@@ -1073,7 +1073,7 @@ ContinueForEach:   '---> 2008.06.06 データを部分的にチェックしな�
         Dim selectItem As ListViewItem
         For Each selectItem In lstTrack.SelectedItems
             Select Case GetObject(GetObjectIndex(selectItem)).EditFlag
-                Case EEditFlag.Error_Item, EEditFlag.Error
+                Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
                     Return True
             End Select
         Next
@@ -1610,7 +1610,7 @@ ContinueForEach:   '---> 2008.06.06 データを部分的にチェックしな�
                         ' An appended entry's ID is the collection count after the Add. For
                         ' example, adding to 12 entries gives ID "13".
                         strID = m_DeviceInfo.DeviceData.Authentication.TrackCollection.Count.ToString
-                        newEditFlag = EEditFlag.AppendED
+                        newEditFlag = EEditFlag.Appended
                     End If
                 Else
                     '再利用 or 編集ステータス "Delete"のデータ貼り付け時
@@ -1618,7 +1618,7 @@ ContinueForEach:   '---> 2008.06.06 データを部分的にチェックしな�
                     ' Pasting over an existing slot keeps that slot's TrackID and marks it EditED,
                     ' so the paste counts as an edit of the slot rather than an add.
                     strID = .Item(intSetIndex).TrackSetting.TrackID
-                    newEditFlag = EEditFlag.EditED
+                    newEditFlag = EEditFlag.Modified
                     .Item(intSetIndex) = objPasteList(intPasteCounter).Copy()
                 End If
                 ' 2008/06/10追記 
@@ -1637,7 +1637,7 @@ ContinueForEach:   '---> 2008.06.06 データを部分的にチェックしな�
                             intSetIndex, _
                             m_DeviceInfo.DeviceData.Authentication.TrackCollection, strErrorMsg) = False Then
                     '有効性チェックでエラーになった場合、ステータスをエラーにする
-                    .Item(intSetIndex).EditFlag = EEditFlag.Error_Item
+                    .Item(intSetIndex).EditFlag = EEditFlag.OnError
                 End If
             End With
             ' After an append, intLastDataIndex is -1, so the next search starts again from row 0.
@@ -1771,17 +1771,17 @@ ContinueForEach:   '---> 2008.06.06 データを部分的にチェックしな�
                         objDefaultInfo = m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo( _
                                                             CType(.AuthUserSetting.AuthNo, Integer)).Copy()
                         '編集フラグを更新
-                        If .EditFlag = EEditFlag.Edit Then
+                        If .EditFlag = EEditFlag.Registered Then
                             If Not objDefaultInfo Is Nothing Then
                                 If Not .Equals(objDefaultInfo) Then
-                                    .EditFlag = EEditFlag.EditED
+                                    .EditFlag = EEditFlag.Modified
                                 End If
                             End If
                             '2008.12.31 add CT04441 start
-                        ElseIf .EditFlag = EEditFlag.EditED Then
+                        ElseIf .EditFlag = EEditFlag.Modified Then
                             If Not objDefaultInfo Is Nothing Then
                                 If .Equals(objDefaultInfo) Then
-                                    .EditFlag = EEditFlag.Edit
+                                    .EditFlag = EEditFlag.Registered
                                 End If
                             End If
                             '2008.12.31 add CT04441 end

@@ -371,7 +371,7 @@ Namespace GUI.MdiChild.AuthSetting
                     ' UserEditFormを表示
                     If .ShowDialog() = DialogResult.OK Then
                         ' 編集フラグを設定
-                        .EditUserInfo.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Inserted
+                        .EditUserInfo.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
                         ' 前回表示フラグを設定
                         .EditUserInfo.IsDisplayValue = True
 
@@ -515,7 +515,7 @@ Namespace GUI.MdiChild.AuthSetting
                 ' The user is checked against the whole collection at its own index. A failure
                 ' flags the user UpdatedWithError instead of rejecting the edit.
                 If (Utility.CUser.Validator(objItem, m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Security, m_DeviceInfo.DeviceData.Authentication.AuthSetting, intListIndex, m_DeviceInfo.DeviceData.Authentication.UserCollection, m_DeviceInfo.DeviceData.Authentication.TrackCollection, Utility.CUser.IsVisibleTrackSetting(m_DeviceInfo), strMessage, m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting) = False) Then
-                    objItem.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.UpdatedWithError
+                    objItem.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
 
                 Else
 
@@ -523,11 +523,11 @@ Namespace GUI.MdiChild.AuthSetting
                     ' example, with 10 baseline users, index 10 is Inserted. A user equal to its
                     ' baseline returns to Original, so an edit that is undone clears the flag.
                     If (intListIndex + 1) > GetOriginalCollection().Count Then
-                        objItem.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Inserted
+                        objItem.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
                     ElseIf objItem.Equals(GetOriginalInfo(intListIndex)) Then
-                        objItem.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Original
+                        objItem.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
                     Else
-                        objItem.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Updated
+                        objItem.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
                 End If
             Next
@@ -633,7 +633,7 @@ Namespace GUI.MdiChild.AuthSetting
                 If Me(intObjectIndex).IsError() Then
                     objOriginal = New DataObjectV401.Device.UserAuth.CUserInfo
                     objOriginal.SetDefault()
-                ElseIf Me(intObjectIndex).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Inserted Then
+                ElseIf Me(intObjectIndex).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     objOriginal = New DataObjectV401.Device.UserAuth.CUserInfo
                     objOriginal.SetDefault()
                 Else
@@ -653,11 +653,11 @@ Namespace GUI.MdiChild.AuthSetting
                     ' The same flag rule as in SetList: beyond the baseline count it is Inserted,
                     ' equal to the baseline it is Original, otherwise Updated.
                     If (intObjectIndex + 1) > GetOriginalCollection().Count Then
-                        .EditUserInfo.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Inserted
+                        .EditUserInfo.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
                     ElseIf .EditUserInfo.Equals(GetOriginalInfo(intObjectIndex)) Then
-                        .EditUserInfo.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Original
+                        .EditUserInfo.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
                     Else
-                        .EditUserInfo.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Updated
+                        .EditUserInfo.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
 
                     Me(intObjectIndex) = .EditUserInfo
@@ -825,7 +825,7 @@ Namespace GUI.MdiChild.AuthSetting
         ''' <summary>
         ''' Me(i) reads and writes the collection by collection index, not by list row.
         ''' </summary>
-        Default Private Property GetObject(ByVal intObjectIndex As Integer) As DataObjectV401.Device.UserAuth.CUserInfo
+        Private Property GetObject(ByVal intObjectIndex As Integer) As DataObjectV401.Device.UserAuth.CUserInfo
             Get
                 Return m_DeviceInfo.DeviceData.Authentication.UserCollection.Item(intObjectIndex)
             End Get
@@ -945,8 +945,8 @@ Namespace GUI.MdiChild.AuthSetting
             For Each li In lstUser.SelectedItems
                 ' True if any selected user is flagged UpdatedWithError or AddedWithError.
                 Select Case Me.GetObject(GetObjectIndex(li)).EditFlag
-                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.UpdatedWithError, _
-                        DataObjectV401.Device.Common.CEnumDefine.EEditFlag.AddedWithError
+                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError, _
+                        DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                         Return True
                     Case Else
                         Continue For
@@ -1413,12 +1413,12 @@ Namespace GUI.MdiChild.AuthSetting
                     ' An appended user gets the new collection size as its AuthNo. For example,
                     ' the 7th user gets "7". An overwritten slot keeps its existing AuthNo.
                     strAuthNo = m_DeviceInfo.DeviceData.Authentication.UserCollection.Count.ToString
-                    objEditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Inserted
+                    objEditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
                 Else
                     ' 既存データを上書き
                     intCopyCount = intCollectIndex
                     strAuthNo = m_DeviceInfo.DeviceData.Authentication.UserCollection.Item(intCopyCount).AuthUserSetting.AuthNo
-                    objEditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Updated
+                    objEditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                     m_DeviceInfo.DeviceData.Authentication.UserCollection.Item(intCopyCount) = objUsers.Item(intIndex).Copy
                 End If
 
@@ -1434,7 +1434,7 @@ Namespace GUI.MdiChild.AuthSetting
                 ' エラーチェック
                 With m_DeviceInfo.DeviceData.Authentication.UserCollection
                     If Utility.CUser.Validator(.Item(intCopyCount), m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Security, m_DeviceInfo.DeviceData.Authentication.AuthSetting, intCopyCount, m_DeviceInfo.DeviceData.Authentication.UserCollection, m_DeviceInfo.DeviceData.Authentication.TrackCollection, Utility.CUser.IsVisibleTrackSetting(m_DeviceInfo), strMessage, m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting) = False Then
-                        m_DeviceInfo.DeviceData.Authentication.UserCollection.Item(intCopyCount).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.UpdatedWithError
+                        m_DeviceInfo.DeviceData.Authentication.UserCollection.Item(intCopyCount).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
                     End If
 
                 End With
@@ -1619,7 +1619,7 @@ Namespace GUI.MdiChild.AuthSetting
                         ' Only a user with a baseline is flagged Updated. An inserted user keeps
                         ' its Inserted flag.
                         If objSrc IsNot Nothing AndAlso Not Me.GetOriginalInfo(Me.GetObjectIndex(li)).Equals(objItem) Then
-                            objItem.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Updated
+                            objItem.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                         End If
 
                         ' バッファ保存 & 表示更新

@@ -13,7 +13,7 @@ Public Class MfpCounterInfo
     Inherits AbstractMfpView
 
 #Region "コンストラクタ"
-    Sub New(ByVal _DeviceManagementInfo As Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo, _
+    Sub New(ByVal _DeviceManagementInfo As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo, _
             ByVal _DeviceInfo As v4.DataObjectV401.CDevice, _
             ByVal _ParameterInfo As CParameterInfo)
         MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)

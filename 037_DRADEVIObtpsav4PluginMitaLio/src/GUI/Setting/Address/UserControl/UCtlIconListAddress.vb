@@ -80,9 +80,9 @@ Namespace GUI.Setting.Address.UserControl
                 ' Edit state is checked first, so a deleted or empty entry shows that icon
                 ' whatever its send mode.
                 Select Case .EditFlag
-                    Case EEditFlag.NoEntry
+                    Case EEditFlag.NotRegistered
                         index = IMAGE_INDEX_NO_ENTRY
-                    Case EEditFlag.Del
+                    Case EEditFlag.Deleted
                         ' VB names ignore case, so this is IMAGE_INDEX_DELETE, image 11.
                         index = IMAGE_INDEX_Delete
                     Case Else
@@ -128,9 +128,9 @@ Namespace GUI.Setting.Address.UserControl
             Dim index As Integer = IMAGE_INDEX_NO_ENTRY
             With objGroupAbbr
                 Select Case .EditFlag
-                    Case EEditFlag.NoEntry
+                    Case EEditFlag.NotRegistered
                         index = IMAGE_INDEX_NO_ENTRY
-                    Case EEditFlag.Del
+                    Case EEditFlag.Deleted
                         index = IMAGE_INDEX_Delete
                     Case Else
                         ' Every group that is not empty or deleted gets the scan group icon 8, and
@@ -152,9 +152,9 @@ Namespace GUI.Setting.Address.UserControl
             Dim index As Integer = IMAGE_INDEX_NO_ENTRY
             With objProgramKey
                 Select Case .EditFlag
-                    Case EEditFlag.NoEntry
+                    Case EEditFlag.NotRegistered
                         index = IMAGE_INDEX_NO_ENTRY
-                    Case EEditFlag.Del
+                    Case EEditFlag.Deleted
                         index = IMAGE_INDEX_Delete
                     Case Else
                         ' Program keys also map the Abbr and Group send modes, which the
@@ -174,7 +174,7 @@ Namespace GUI.Setting.Address.UserControl
                                 index = IMAGE_INDEX_Ifax
                             Case SendModeType.No_Entry
                                 ' Program keys have their own no-entry icon, distinct from the
-                                ' empty-slot icon 0 that EEditFlag.NoEntry gives.
+                                ' empty-slot icon 0 that EEditFlag.NotRegistered gives.
                                 index = IMAGE_INDEX_ProgramNO_ENTRY
                             Case SendModeType.SipFax
                                 index = IMAGE_INDEX_ProgramSipFax

@@ -1,4 +1,4 @@
-Namespace GUI.Setting.Address.UserControl
+Namespace GUI.Setting.Authentication.UserControl
     ''' <summary>
     ''' Holds only the designer-built 16x16 authentication-setting icon list.
     ''' </summary>
