@@ -937,22 +937,22 @@ Namespace GUI
             UpdateAddressTree(objDevice)
 
             '宛先User認証設定を更新する
-            If myAbstractMfpView(EMFPTyp.mfpAddressInfo) IsNot Nothing Then
-                CType(myAbstractMfpView(EMFPTyp.mfpAddressInfo), MdiChild.AddressSetting.MfpAddressInfo).DispData()
+            If myAbstractMfpView(TreeItem_AddressInfo) IsNot Nothing Then
+                CType(myAbstractMfpView(TreeItem_AddressInfo), MdiChild.AddressSetting.MfpAddressInfo).DispData()
             End If
 
 
             'Trackdata一覧を更新する
             If blnUpdateTrackList Then
-                If myAbstractMfpView(EMFPTyp.mfpTrackSetting) IsNot Nothing Then
-                    CType(myAbstractMfpView(EMFPTyp.mfpTrackSetting), MdiChild.AuthSetting.MfpTrackSetting).DispListView()
+                If myAbstractMfpView(TreeItem_TrackSetting) IsNot Nothing Then
+                    CType(myAbstractMfpView(TreeItem_TrackSetting), MdiChild.AuthSetting.MfpTrackSetting).DispListView()
                 End If
             End If
 
             'User認証一覧を更新する
             If blnUpdateUserList Then
-                If myAbstractMfpView(EMFPTyp.mfpUserSetting) IsNot Nothing Then
-                    CType(myAbstractMfpView(EMFPTyp.mfpUserSetting), MdiChild.AuthSetting.MfpUserSetting).DispListView()
+                If myAbstractMfpView(TreeItem_UserSetting) IsNot Nothing Then
+                    CType(myAbstractMfpView(TreeItem_UserSetting), MdiChild.AuthSetting.MfpUserSetting).DispListView()
                 End If
             End If
             '管理者パスワードの更新

@@ -235,7 +235,7 @@ Namespace GUI
                         Return CResource.GetResource("AuthModeSimple_UserAuth", "", "")
                     Case DataObjectV401.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                         Return CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-                    Case DataObjectV401.Device.UserAuth.CAuthSetting.EAuthModeSimple.Not_User_Info
+                    Case DataObjectV401.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
                         Return ""
                     Case Else
                         Return ""
@@ -243,12 +243,12 @@ Namespace GUI
         End Function
 
         ''' <summary>
-        ''' Only Not_User_Info_Allow_Auth disables server settings. Every other mode, including
+        ''' Only ErrorMode disables server settings. Every other mode, including
         ''' unlisted ones, returns True.
         ''' </summary>
         Public Function DoAuthServerSetting(ByVal objAuthSetting As DataObjectV401.Device.UserAuth.CAuthSetting) As Boolean
             Select Case objAuthSetting.SimpleAuthenticateMode
-                Case DataObjectV401.Device.UserAuth.CAuthSetting.EAuthModeSimple.Not_User_Info_Allow_Auth
+                Case DataObjectV401.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
                     Return False
                 Case Else
                     'Continue with the next
@@ -271,7 +271,7 @@ Namespace GUI
                     Return True
                 Case DataObjectV401.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
-                Case DataObjectV401.Device.UserAuth.CAuthSetting.EAuthModeSimple.Not_User_Info
+                Case DataObjectV401.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
                     Return False
                 Case Else
                     Return False
@@ -294,7 +294,7 @@ Namespace GUI
                     Return False
                 Case DataObjectV401.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
-                Case DataObjectV401.Device.UserAuth.CAuthSetting.EAuthModeSimple.Not_User_Info
+                Case DataObjectV401.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
                     Return False
                 Case Else
                     Return False
@@ -303,7 +303,7 @@ Namespace GUI
 
         ''' <summary>
         ''' Unlike the other Do*Setting functions, Case Else returns True here, so a mode not listed
-        ''' enables authentication settings. Not_User_Info_Allow_Auth gives False here but True in
+        ''' enables authentication settings. ErrorMode gives False here but True in
         ''' DoAuthServerSetting.
         ''' </summary>
         Public Function DoAuthSetting(ByVal objAuthSetting As DataObjectV401.Device.UserAuth.CAuthSetting) As Boolean
@@ -318,9 +318,9 @@ Namespace GUI
                     Return True
                 Case DataObjectV401.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
-                Case DataObjectV401.Device.UserAuth.CAuthSetting.EAuthModeSimple.Not_User_Info
+                Case DataObjectV401.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
                     Return False
-                Case DataObjectV401.Device.UserAuth.CAuthSetting.EAuthModeSimple.Not_User_Info_Allow_Auth
+                Case DataObjectV401.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
                     Return False
                 Case Else
                     Return True
@@ -511,7 +511,7 @@ Namespace GUI
                             Return .NtlmInfo.NtlmDomain
                         ' Both NTLM variants share NtlmInfo, and both NDS variants share
                         ' NdsInfo.NdsTree.
-                        Case DataObjectV401.Device.Common.CEnumDefine.AuthServerType.NtlmCascade
+                        Case DataObjectV401.Device.Common.CEnumDefine.AuthServerType.Ntlmv2
                             Return .NtlmInfo.NtlmDomain
                         Case DataObjectV401.Device.Common.CEnumDefine.AuthServerType.NdsOverTcpIp
                             Return .NdsInfo.NdsTree
@@ -551,7 +551,7 @@ Namespace GUI
                             Return Me.myServerType(2)
                         Case DataObjectV401.Device.Common.CEnumDefine.AuthServerType.Ntlm
                             Return Me.myServerType(3)
-                        Case DataObjectV401.Device.Common.CEnumDefine.AuthServerType.NtlmCascade
+                        Case DataObjectV401.Device.Common.CEnumDefine.AuthServerType.Ntlmv2
                             Return Me.myServerType(4)
                         Case DataObjectV401.Device.Common.CEnumDefine.AuthServerType.NdsOverTcpIp
                             Return Me.myServerType(5)

@@ -496,7 +496,7 @@ Namespace Utility
                         ' A Public target group removes no links. Otherwise the entry is removed
                         ' from every group and program key whose send group differs from the new
                         ' one.
-                        If Not enumCurrentSendMode = SendGroupType.Public Then
+                        If Not enumCurrentSendMode = SendGroupType.DoNotCare Then
                             If Not .WhatIsMySendGroup = enumCurrentSendMode Then
                                 nIndex = -1
                                 nCount = .AbbrNoList.Count
@@ -531,7 +531,7 @@ Namespace Utility
             For Each objCurrenProgramKey In objProgramKeyCollection
                 With objCurrenProgramKey
                     If (.IsEntry Or .IsError) Then
-                        If Not enumCurrentSendMode = SendGroupType.Public Then
+                        If Not enumCurrentSendMode = SendGroupType.DoNotCare Then
                             If Not .WhatIsMySendGroup = enumCurrentSendMode Then
                                 If .WhatIsMySendMode = CEnumDefine.SendModeType.Abbr Then
                                     ' Only program keys that point at this entry through an Abbr
@@ -558,7 +558,7 @@ Namespace Utility
             ' links.
             Select Case strSendMode
                 Case "Email"
-                    Return SendGroupType.Public
+                    Return SendGroupType.DoNotCare
                 Case "Ftp"
                     Return SendGroupType.Scan
                 Case "Smb"
@@ -566,19 +566,19 @@ Namespace Utility
                 Case "Fax"
                     Return SendGroupType.Fax
                 Case "Box"
-                    Return SendGroupType.Public
+                    Return SendGroupType.DoNotCare
                 Case "Ifax"
-                    Return SendGroupType.Public
+                    Return SendGroupType.DoNotCare
                 Case "Abbr"
-                    Return SendGroupType.Public
+                    Return SendGroupType.DoNotCare
                 Case "GroupAbbr"
-                    Return SendGroupType.Public
+                    Return SendGroupType.DoNotCare
                 Case "UniversalSend"
-                    Return SendGroupType.Public
+                    Return SendGroupType.DoNotCare
                 Case "None"
-                    Return SendGroupType.Public
+                    Return SendGroupType.DoNotCare
                 Case ""
-                    Return SendGroupType.Public
+                    Return SendGroupType.DoNotCare
                 Case "SipFax"
                 Case "IPAddressFax"
             End Select

@@ -323,7 +323,7 @@ Public Class CProgramKey
                             Exit For
                         ' A group-abbr key counts as linked when its group's member list contains
                         ' the number, even though the key itself holds only the group number.
-                        ElseIf .WhatIsMySendMode = SendModeType.abbrGroup Then
+                        ElseIf .WhatIsMySendMode = SendModeType.GroupAbbr Then
                             '転送先はグループ短縮かどうかを判断する
                             Dim objGroupAbbr As DataObjectV401.Device.Address.CGroupAbbr = Nothing
                             ' A Nothing result skips this key. The group's GroupAbbrNo must
@@ -362,7 +362,7 @@ Public Class CProgramKey
         If IsNumeric(strGroupAbbrNo) Then
             For Each objProgramKey As DataProgramKey In objProgramKeyCollection
                 With objProgramKey
-                    If .WhatIsMySendMode = SendModeType.abbrGroup Then
+                    If .WhatIsMySendMode = SendModeType.GroupAbbr Then
                         ' This is the same numeric match as for single abbreviations. An entry
                         ' whose GroupAbbrNo cannot convert throws InvalidCastException, because
                         ' this method has no Try.
@@ -395,7 +395,7 @@ Public Class CProgramKey
             If IsNumeric(strGroupAbbrNo) Then
                 For Each objProgramKey As DataProgramKey In objProgramKeyCollection
                     With objProgramKey
-                        If .WhatIsMySendMode = SendModeType.abbrGroup Then
+                        If .WhatIsMySendMode = SendModeType.GroupAbbr Then
                             If CInt(.SendConfiguration.AddressInfo.GroupAbbrNo) = CInt(strGroupAbbrNo) Then
                                 bolResult = True
                                 Exit For
@@ -474,7 +474,7 @@ Public Class CProgramKey
                     ' model. Internet fax offers Tiff only, and the other fax modes offer both.
                     Select Case objProgramKey.WhatIsMySendMode
                         Case v4.DataObjectV401.Device.Common.CEnumDefine.SendModeType.sipFax, _
-                             v4.DataObjectV401.Device.Common.CEnumDefine.SendModeType.ipFax
+                             v4.DataObjectV401.Device.Common.CEnumDefine.SendModeType.IPAddressFax
                             Select Case objProgramKey.WhatIsMyTargetModel
                                 Case v4.DataObjectV401.Device.Common.CEnumDefine.TargetModelType.color
                                     .Add(New BizCommon.Combo.CComboBoxListItem("Pdf", _
@@ -2180,7 +2180,7 @@ Public Class CProgramKey
             .ScanConfiguration.OriginalErase.IsFrameErase = True
 
             Select Case objProgramKey.WhatIsMySendMode
-                Case SendModeType.sipFax, SendModeType.ipFax
+                Case SendModeType.sipFax, SendModeType.IPAddressFax
                     Select Case objProgramKey.WhatIsMyTargetModel
                         Case TargetModelType.color
                             .ScanConfiguration.FileFormat = "Pdf"
@@ -2377,7 +2377,7 @@ Public Class CProgramKey
                         If objParameterInfo.IsSupportSipFax(objMyDeviceInfo) Then
                             objClone = entry.Copy
                         End If
-                    Case SendModeType.ipFax
+                    Case SendModeType.IPAddressFax
                         If objParameterInfo.IsSupportIPAddressFax(objMyDeviceInfo) Then
                             objClone = entry.Copy
                         End If

@@ -870,8 +870,8 @@ Namespace GUI.Main
             End If
             ' 認証データタイプに対応したプラグインのインストール有無を判定する。
             Select Case objDeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType
-                ' Mifare and TypeA share the same plugin check.
-                Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare, CAuthDeviceSetting.AuthDataTypeEnum.TypeA
+                ' Mifare and MifarePid share the same plugin check.
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare, CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                     Dim objPlugin As DRADEVIO.bt.Library.UserAuth.CICCardPlugin
                     objPlugin = New DRADEVIO.bt.Library.UserAuth.CICCardPlugin
                     Try
@@ -898,7 +898,7 @@ Namespace GUI.Main
                         objPlugin = Nothing
                     End Try
 
-                Case CAuthDeviceSetting.AuthDataTypeEnum.FCF_CAMPUS_CARD
+                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                     Dim objPlugin As DRADEVIO.bt.Library.UserAuth.CFcfCampusCardPlugin
                     objPlugin = New DRADEVIO.bt.Library.UserAuth.CFcfCampusCardPlugin
                     Try
@@ -911,7 +911,7 @@ Namespace GUI.Main
                         objPlugin = Nothing
                     End Try
 
-                Case CAuthDeviceSetting.AuthDataTypeEnum.FCF_GENERIC_CARD
+                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                     Dim objPlugin As DRADEVIO.bt.Library.UserAuth.CFcfGenericCardPlugin
                     objPlugin = New DRADEVIO.bt.Library.UserAuth.CFcfGenericCardPlugin
                     Try
@@ -923,7 +923,7 @@ Namespace GUI.Main
                     Finally
                         objPlugin = Nothing
                     End Try
-                Case CAuthDeviceSetting.AuthDataTypeEnum.HANSHIN_CARD
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                     Dim objPlugin As DRADEVIO.bt.Library.UserAuth.CSsfcCard
                     objPlugin = New DRADEVIO.bt.Library.UserAuth.CSsfcCard
                     Try

@@ -364,7 +364,7 @@ Namespace GUI.Main
         ''' and shows what the device holds after it.
         ''' </summary>
         Private Sub RestoreAuthSetting(ByVal sender As Object, ByVal e As EventArgs) Handles mnuAuthRestore.Click
-            Dim control As New AuthRestore.AuthRestoreControl(Me.TargetDeviceManagementInfo, Me.TargetDevice, Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath)
+            Dim control As New AuthRestore.AuthRestoreControl(Me.TargetDeviceManagementInfo, Me.TargetDevice, Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath, False, True)
             If Not control.Execute() Then Return
             Me.TargetDeviceManagementInfo = control.ResultManagementInfo
             Me.TargetDevice = control.ResultDevice

@@ -76,14 +76,14 @@ Public Class AuthRestoreCompletePanel
                 ' エラーがある場合
                 ' ログ表示ボタン表示
                 If m_AuthRestoreSetting.EndWithSuccess = False Then
-                    ' The five PRIFLAG verify errors hide the log button. Every other failure code
-                    ' shows it.
+                    ' Five codes hide the log button. Every other failure code shows it. (SdkLib
+                    ' V401 names no verify errors: these are the five codes 172 hides the button for.)
                     Select Case m_AuthRestoreSetting.LastErrorInfo
-                        Case ComSequence.CSdkSequence.ESDKLIBERROR.PRIFLAG_VER_VERIFY_ERROR, _
-                             ComSequence.CSdkSequence.ESDKLIBERROR.PRIFLAG_LV_VERIFY_ERROR, _
-                             ComSequence.CSdkSequence.ESDKLIBERROR.PRIFLAG_REF_VERIFY_ERROR, _
-                             ComSequence.CSdkSequence.ESDKLIBERROR.PRIFLAG_APL_VERIFY_ERROR, _
-                             ComSequence.CSdkSequence.ESDKLIBERROR.PRIFLAG_ACS_VERIFY_ERROR
+                        Case ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHDATA, _
+                             ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHSERVER, _
+                             ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE, _
+                             ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_SECURITY_MODE, _
+                             ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_MARKETAREA
                             btnLog_Acs.Visible = False
                         Case Else
                             btnLog_Acs.Visible = True

@@ -110,20 +110,20 @@ Public Class AuthRestoreConfirmPanel
     ''' </summary>
     Public Function DoUserSetting(ByVal objAuthSetting As CAuthSetting) As Boolean
 
-        ' True only for UserLogin and UserLoginAndCard. None, ExternalServer, card-only modes and
+        ' True only for UserAuth and UserAuthAndTrack. None, MiddleServer, the track-only modes and
         ' any unlisted value give False.
         Select Case objAuthSetting.SimpleAuthenticateMode
             Case CAuthSetting.EAuthModeSimple.None
                 Return False
-            Case CAuthSetting.EAuthModeSimple.Card
+            Case CAuthSetting.EAuthModeSimple.TrackAccount
                 Return False
-            Case CAuthSetting.EAuthModeSimple.CardAndPassword
+            Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                 Return False
-            Case CAuthSetting.EAuthModeSimple.UserLogin
+            Case CAuthSetting.EAuthModeSimple.UserAuth
                 Return True
-            Case CAuthSetting.EAuthModeSimple.UserLoginAndCard
+            Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True
-            Case CAuthSetting.EAuthModeSimple.ExternalServer
+            Case CAuthSetting.EAuthModeSimple.MiddleServer
                 Return False
             Case Else
                 Return False
@@ -136,20 +136,20 @@ Public Class AuthRestoreConfirmPanel
     ''' </summary>
     Public Function DoTrackSetting(ByVal objAuthSetting As CAuthSetting) As Boolean
 
-        ' True only for Card, CardAndPassword and UserLoginAndCard. UserLoginAndCard is the one
+        ' True only for TrackAccount, TrackPasswordOnly and UserAuthAndTrack. UserAuthAndTrack is the one
         ' mode where both this and DoUserSetting return True.
         Select Case objAuthSetting.SimpleAuthenticateMode
             Case CAuthSetting.EAuthModeSimple.None
                 Return False
-            Case CAuthSetting.EAuthModeSimple.Card
+            Case CAuthSetting.EAuthModeSimple.TrackAccount
                 Return True
-            Case CAuthSetting.EAuthModeSimple.CardAndPassword
+            Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                 Return True
-            Case CAuthSetting.EAuthModeSimple.UserLogin
+            Case CAuthSetting.EAuthModeSimple.UserAuth
                 Return False
-            Case CAuthSetting.EAuthModeSimple.UserLoginAndCard
+            Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True
-            Case CAuthSetting.EAuthModeSimple.ExternalServer
+            Case CAuthSetting.EAuthModeSimple.MiddleServer
                 Return False
             Case Else
                 Return False

@@ -18,5 +18,7 @@ Namespace GUI.Main.AuthRestore
         Public LogFilename As String = ""
         Public ManagementInfo As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
         Public Device As DataObjectV401.CDevice
+        Public DeviceConflict As Boolean
+        Public EnableAuthDevice As Boolean = True
     End Class
 End Namespace

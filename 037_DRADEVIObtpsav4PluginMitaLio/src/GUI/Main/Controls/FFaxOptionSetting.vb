@@ -14,9 +14,9 @@ Public Class FFaxOptionSetting
     Private myParameterInfo As CParameterInfo
 
     ''' <summary>ファクス宛先タイプ</summary>
-    Private mySendMode As SendModeType = CEnumDefine.SendModeType.Fax_40
+    Private mySendMode As SendModeType = CEnumDefine.SendModeType.Fax
     ''' <summary>相手先機種</summary>
-    Private myDeviceType As TargetModelType = CEnumDefine.TargetModelType.Mono_Device
+    Private myDeviceType As TargetModelType = CEnumDefine.TargetModelType.Monochrome
 #End Region
 
 #Region "Props"
@@ -103,14 +103,14 @@ Public Class FFaxOptionSetting
         ' fields from the radios before the device-type check below runs. No colour radio is
         ' checked yet, so myDeviceType becomes Mono_Device at this point; the defaults only come
         ' through unchanged because they already match that.
-        If Me.mySendMode = CEnumDefine.SendModeType.Fax_40 Then
+        If Me.mySendMode = CEnumDefine.SendModeType.Fax Then
             Me.rdoFax_Acs.Checked = True
         Else
             Me.rdoSipFax_Acs.Checked = True
         End If
 
         ' Any value other than Color_Device is shown as mono.
-        If Me.myDeviceType = CEnumDefine.TargetModelType.Color_Device Then
+        If Me.myDeviceType = CEnumDefine.TargetModelType.Color Then
             Me.rdoDeviceTypeColor_Acs.Checked = True
         Else
             Me.rdoDeviceTypeMono_Acs.Checked = True
@@ -189,18 +189,18 @@ Public Class FFaxOptionSetting
     Private Sub updateData()
         'ファクス宛先タイプ選択
         If Me.rdoFax_Acs.Checked = True Then
-            Me.mySendMode = CEnumDefine.SendModeType.Fax_40
+            Me.mySendMode = CEnumDefine.SendModeType.Fax
         Else
-            Me.mySendMode = CEnumDefine.SendModeType.SipFax_40
+            Me.mySendMode = CEnumDefine.SendModeType.SipFax
         End If
 
         'デバイスタイプ
         If Me.rdoDeviceTypeColor_Acs.Checked = True Then
             ' Only the colour radio's CheckedChanged is handled. Checking mono unchecks colour in
             ' the same group, which raises that event and brings us here.
-            Me.myDeviceType = CEnumDefine.TargetModelType.Color_Device
+            Me.myDeviceType = CEnumDefine.TargetModelType.Color
         Else
-            Me.myDeviceType = CEnumDefine.TargetModelType.Mono_Device
+            Me.myDeviceType = CEnumDefine.TargetModelType.Monochrome
         End If
 
 

@@ -287,53 +287,53 @@ Namespace GUI.Main.FileIO
             For i = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1
                 ' Entries the backup carried as Delete are reset to unedited, so they show as
                 ' plain imported data and not as pending deletions.
-                If _Device.DeviceData.Address.AbbrCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.Address.AbbrCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.NONE_EDIT_OBJECT
+                If _Device.DeviceData.Address.AbbrCollection.Item(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.Address.AbbrCollection.Item(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End If
             Next
 
             For j = 0 To _Device.DeviceData.Address.GroupAbbrCollection.Count - 1
-                If _Device.DeviceData.Address.GroupAbbrCollection.Item(j).EditFlag = CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.Address.GroupAbbrCollection.Item(j).EditFlag = CEnumDefine.EEditFlag.NONE_EDIT_OBJECT
+                If _Device.DeviceData.Address.GroupAbbrCollection.Item(j).EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.Address.GroupAbbrCollection.Item(j).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End If
             Next
 
             'Program Key Collection表示項目リスト
             For k = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1
-                If _Device.DeviceData.Address.ProgramKeyCollection.Item(k).EditFlag = CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.Address.ProgramKeyCollection.Item(k).EditFlag = CEnumDefine.EEditFlag.NONE_EDIT_OBJECT
+                If _Device.DeviceData.Address.ProgramKeyCollection.Item(k).EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.Address.ProgramKeyCollection.Item(k).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End If
             Next
 
 
             'Subject & Contents & Prefix & Suffix Setting
             For m = 0 To _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Count - 1
-                If _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Item(m).EditFlag = CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Item(m).EditFlag = CEnumDefine.EEditFlag.NONE_EDIT_OBJECT
+                If _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Item(m).EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Item(m).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End If
             Next
 
             For n = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Item(n).EditFlag = CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Item(n).EditFlag = CEnumDefine.EEditFlag.NONE_EDIT_OBJECT
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Item(n).EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Item(n).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End If
             Next
 
             For o = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Item(o).EditFlag = CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Item(o).EditFlag = CEnumDefine.EEditFlag.NONE_EDIT_OBJECT
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Item(o).EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Item(o).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End If
             Next
 
             For p = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Item(p).EditFlag = CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Item(p).EditFlag = CEnumDefine.EEditFlag.NONE_EDIT_OBJECT
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Item(p).EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Item(p).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End If
             Next
 
             For q = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Item(q).EditFlag = CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Item(q).EditFlag = CEnumDefine.EEditFlag.NONE_EDIT_OBJECT
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Item(q).EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Item(q).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End If
             Next
 
@@ -343,42 +343,42 @@ Namespace GUI.Main.FileIO
                 ' original. The list keeps its length, so indexes still line up with the working
                 ' list, but none of the backup's contents remain as originals.
                 _Device.DeviceDataB02.Address.AbbrCollection.Item(r) = New DataObjectV401.Device.Address.CAbbr()
-                _Device.DeviceDataB02.Address.AbbrCollection.Item(r).EditFlag = CEnumDefine.EEditFlag.NONE_EDIT_ORIGINAL_OBJECT
+                _Device.DeviceDataB02.Address.AbbrCollection.Item(r).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
 
             For r = 0 To _Device.DeviceDataB02.Address.GroupAbbrCollection.Count - 1
                 _Device.DeviceDataB02.Address.GroupAbbrCollection.Item(r) = New DataObjectV401.Device.Address.CGroupAbbr()
-                _Device.DeviceDataB02.Address.GroupAbbrCollection.Item(r).EditFlag = CEnumDefine.EEditFlag.NONE_EDIT_ORIGINAL_OBJECT
+                _Device.DeviceDataB02.Address.GroupAbbrCollection.Item(r).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
 
             For r = 0 To _Device.DeviceDataB02.Address.ProgramKeyCollection.Count - 1
                 _Device.DeviceDataB02.Address.ProgramKeyCollection.Item(r) = New DataObjectV401.Device.Address.CProgramKey()
-                _Device.DeviceDataB02.Address.ProgramKeyCollection.Item(r).EditFlag = CEnumDefine.EEditFlag.NONE_EDIT_ORIGINAL_OBJECT
+                _Device.DeviceDataB02.Address.ProgramKeyCollection.Item(r).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
 
             For r = 0 To _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList.Count - 1
                 _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList.Item(r) = New DataObjectV401.Device.Address.Parameter.CProgramPageName()
-                _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList.Item(r).EditFlag = CEnumDefine.EEditFlag.NONE_EDIT_ORIGINAL_OBJECT
+                _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList.Item(r).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
 
             For r = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Item(r) = New DataObjectV401.Device.AdminSetting.Permanent.Parameter.CSubjectSetting()
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Item(r).EditFlag = CEnumDefine.EEditFlag.NONE_EDIT_ORIGINAL_OBJECT
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Item(r).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
 
             For r = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Item(r) = New DataObjectV401.Device.AdminSetting.Permanent.Parameter.CContentSetting()
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Item(r).EditFlag = CEnumDefine.EEditFlag.NONE_EDIT_ORIGINAL_OBJECT
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Item(r).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
 
             For r = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Item(r) = New DataObjectV401.Device.AdminSetting.Permanent.Parameter.CPrefixSetting()
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Item(r).EditFlag = CEnumDefine.EEditFlag.NONE_EDIT_ORIGINAL_OBJECT
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Item(r).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
 
             For r = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Item(r) = New DataObjectV401.Device.AdminSetting.Permanent.Parameter.CSuffixSetting()
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Item(r).EditFlag = CEnumDefine.EEditFlag.NONE_EDIT_ORIGINAL_OBJECT
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Item(r).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
 
             '[TASK][BTS_1017]インポート後、Configurationファイル出力時に例外が発生する件の修正 Start

@@ -231,7 +231,7 @@ Public Class MfpPageNameSetting
     ''' <summary>
     ''' The default property makes Me(i) index the device's working page-name list.
     ''' </summary>
-    Private Property [GetObject](ByVal intObjectIndex As Integer) As CProgramPageName
+    Default Friend Property [GetObject](ByVal intObjectIndex As Integer) As CProgramPageName
         Get
             Return m_DeviceInfo.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(intObjectIndex)
         End Get

@@ -239,7 +239,7 @@ Partial Public Class MfpTitleSetting
     ''' <summary>
     ''' The index is the zero-based position in SubjectSettingList, as stored in each row's Tag.
     ''' </summary>
-    Private Property GetObject(ByVal intObjectIndex As Integer) As CSubjectSetting
+    Default Friend Property GetObject(ByVal intObjectIndex As Integer) As CSubjectSetting
         Get
             Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(intObjectIndex)
         End Get

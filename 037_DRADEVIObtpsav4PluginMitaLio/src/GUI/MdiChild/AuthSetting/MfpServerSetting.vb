@@ -278,7 +278,7 @@ Public Class MfpServerSetting
     ''' <paramname="intObjectIndex">対象のインデックス</paramname>
     ''' <returns>CAuthenticationServerInfo</returns>
     ''' <remarks></remarks>
-    Private Property [GetObject](ByVal intObjectIndex As Integer) _
+    Default Friend Property [GetObject](ByVal intObjectIndex As Integer) _
                                             As CAuthenticationServerInfo
         Get
             ' intObjectIndex is the Tag of a row, which is the zero-based list position.

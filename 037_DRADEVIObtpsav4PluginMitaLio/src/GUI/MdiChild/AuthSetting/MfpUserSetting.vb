@@ -825,7 +825,7 @@ Namespace GUI.MdiChild.AuthSetting
         ''' <summary>
         ''' Me(i) reads and writes the collection by collection index, not by list row.
         ''' </summary>
-        Private Property GetObject(ByVal intObjectIndex As Integer) As DataObjectV401.Device.UserAuth.CUserInfo
+        Default Friend Property GetObject(ByVal intObjectIndex As Integer) As DataObjectV401.Device.UserAuth.CUserInfo
             Get
                 Return m_DeviceInfo.DeviceData.Authentication.UserCollection.Item(intObjectIndex)
             End Get

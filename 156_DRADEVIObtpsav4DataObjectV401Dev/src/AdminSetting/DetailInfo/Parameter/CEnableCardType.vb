@@ -31,6 +31,11 @@ Namespace AdminSetting.DetailInfo.Parameter
         ' Description:モジュールの入れ替え
         ''' <summary>HID</summary>
         Private myHid As String
+        Private myMifarePid As String
+        Private myLegicPid As String
+        Private mySsfc As String
+        Private myFcfGeneral As String
+        Private myFcfCampus As String
         '2769 2011/04/11 ADD end -----------------------------------------------------
 
 #End Region
@@ -44,6 +49,11 @@ Namespace AdminSetting.DetailInfo.Parameter
             myFelica = ""
             myMifare = ""
             myHid = "" '2769 2011/04/11 ADD
+            myMifarePid = ""
+            myLegicPid = ""
+            mySsfc = ""
+            myFcfGeneral = ""
+            myFcfCampus = ""
 
         End Sub
 
@@ -101,6 +111,145 @@ Namespace AdminSetting.DetailInfo.Parameter
         '2769 2011/04/11 ADD end -----------------------------------------------------
 #End Region
 
+#Region "MifarePid"
+        Public Property MifarePid() As String
+            Get
+                Return Me.myMifarePid
+            End Get
+            Set(ByVal Value As String)
+                Me.myMifarePid = Value
+            End Set
+        End Property
+#End Region
+
+#Region "LegicPid"
+        Public Property LegicPid() As String
+            Get
+                Return Me.myLegicPid
+            End Get
+            Set(ByVal Value As String)
+                Me.myLegicPid = Value
+            End Set
+        End Property
+#End Region
+
+#Region "Ssfc"
+        Public Property Ssfc() As String
+            Get
+                Return Me.mySsfc
+            End Get
+            Set(ByVal Value As String)
+                Me.mySsfc = Value
+            End Set
+        End Property
+#End Region
+
+#Region "FcfGeneral"
+        Public Property FcfGeneral() As String
+            Get
+                Return Me.myFcfGeneral
+            End Get
+            Set(ByVal Value As String)
+                Me.myFcfGeneral = Value
+            End Set
+        End Property
+#End Region
+
+#Region "FcfCampus"
+        Public Property FcfCampus() As String
+            Get
+                Return Me.myFcfCampus
+            End Get
+            Set(ByVal Value As String)
+                Me.myFcfCampus = Value
+            End Set
+        End Property
+#End Region
+
+#Region "Enable"
+        ' Each card type reads as enabled when its text is exactly "On"; the setters write "On" or "Off".
+        <XmlIgnore()> _
+        Public Property EnableFelica() As Boolean
+            Get
+                Return Com_On.Equals(Me.myFelica)
+            End Get
+            Set(ByVal value As Boolean)
+                Me.myFelica = If(value, Com_On, Com_Off)
+            End Set
+        End Property
+
+        <XmlIgnore()> _
+        Public Property EnableMifare() As Boolean
+            Get
+                Return Com_On.Equals(Me.myMifare)
+            End Get
+            Set(ByVal value As Boolean)
+                Me.myMifare = If(value, Com_On, Com_Off)
+            End Set
+        End Property
+
+        <XmlIgnore()> _
+        Public Property EnableHid() As Boolean
+            Get
+                Return Com_On.Equals(Me.myHid)
+            End Get
+            Set(ByVal value As Boolean)
+                Me.myHid = If(value, Com_On, Com_Off)
+            End Set
+        End Property
+
+        <XmlIgnore()> _
+        Public Property EnableMifarePid() As Boolean
+            Get
+                Return Com_On.Equals(Me.myMifarePid)
+            End Get
+            Set(ByVal value As Boolean)
+                Me.myMifarePid = If(value, Com_On, Com_Off)
+            End Set
+        End Property
+
+        <XmlIgnore()> _
+        Public Property EnableLegicPid() As Boolean
+            Get
+                Return Com_On.Equals(Me.myLegicPid)
+            End Get
+            Set(ByVal value As Boolean)
+                Me.myLegicPid = If(value, Com_On, Com_Off)
+            End Set
+        End Property
+
+        <XmlIgnore()> _
+        Public Property EnableSsfc() As Boolean
+            Get
+                Return Com_On.Equals(Me.mySsfc)
+            End Get
+            Set(ByVal value As Boolean)
+                Me.mySsfc = If(value, Com_On, Com_Off)
+            End Set
+        End Property
+
+        <XmlIgnore()> _
+        Public Property EnableFcfGeneral() As Boolean
+            Get
+                Return Com_On.Equals(Me.myFcfGeneral)
+            End Get
+            Set(ByVal value As Boolean)
+                Me.myFcfGeneral = If(value, Com_On, Com_Off)
+            End Set
+        End Property
+
+        <XmlIgnore()> _
+        Public Property EnableFcfCampus() As Boolean
+            Get
+                Return Com_On.Equals(Me.myFcfCampus)
+            End Get
+            Set(ByVal value As Boolean)
+                Me.myFcfCampus = If(value, Com_On, Com_Off)
+            End Set
+        End Property
+
+#End Region
+
 #Region "Copy"
         ''' <summary>
         ''' Item.黽撥型情報クラスをコピーする
@@ -116,6 +265,11 @@ Namespace AdminSetting.DetailInfo.Parameter
                 .Felica = Me.Felica
                 .Mifare = Me.Mifare
                 .Hid = Me.Hid
+                .MifarePid = Me.MifarePid
+                .LegicPid = Me.LegicPid
+                .Ssfc = Me.Ssfc
+                .FcfGeneral = Me.FcfGeneral
+                .FcfCampus = Me.FcfCampus
             End With
             Return [myClass]
         End Function
@@ -135,6 +289,11 @@ Namespace AdminSetting.DetailInfo.Parameter
                 If Not Me.Felica.Equals(.Felica) Then Return False
                 If Not Me.Mifare.Equals(.Mifare) Then Return False
                 If Not Me.Hid.Equals(.Hid) Then Return False
+                If Not Me.MifarePid.Equals(.MifarePid) Then Return False
+                If Not Me.LegicPid.Equals(.LegicPid) Then Return False
+                If Not Me.Ssfc.Equals(.Ssfc) Then Return False
+                If Not Me.FcfGeneral.Equals(.FcfGeneral) Then Return False
+                If Not Me.FcfCampus.Equals(.FcfCampus) Then Return False
             End With
 
             Return True

@@ -101,7 +101,7 @@ Namespace GUI.Setting.Address.UserControl
                                 index = IMAGE_INDEX_Ifax
                             ' An address entry with no send mode uses the common no-entry icon 0,
                             ' unlike program keys, which use 16.
-                            Case SendModeType.No_Entry
+                            Case SendModeType.NotRegistered
                                 index = IMAGE_INDEX_NO_ENTRY
                             Case SendModeType.SipFax
                                 index = IMAGE_INDEX_AbbrSipFax
@@ -172,7 +172,7 @@ Namespace GUI.Setting.Address.UserControl
                                 index = IMAGE_INDEX_Box
                             Case SendModeType.IFax
                                 index = IMAGE_INDEX_Ifax
-                            Case SendModeType.No_Entry
+                            Case SendModeType.NotRegistered
                                 ' Program keys have their own no-entry icon, distinct from the
                                 ' empty-slot icon 0 that EEditFlag.NotRegistered gives.
                                 index = IMAGE_INDEX_ProgramNO_ENTRY

@@ -1,6 +1,6 @@
 Namespace GUI.Setting.Authentication.UserControl
     ''' <summary>
-    ''' Holds only the designer-built 16x16 authentication-setting icon list.
+    ''' The designer-built 16x16 authentication-setting icon list and the icon of each edit state.
     ''' </summary>
     Public Class UCtlIconListAuth
         Inherits System.Windows.Forms.UserControl
@@ -8,6 +8,43 @@ Namespace GUI.Setting.Authentication.UserControl
         Public Sub New()
             InitializeComponent()
         End Sub
+
+        ''' <summary>The icons of the user, track and server lists.</summary>
+        Public ReadOnly Property Items() As ImageList
+            Get
+                Return imgAuthSetting
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' The icon of an entry by its edit state: 0 registered or empty, 1 added, 2 changed,
+        ''' 3 deleted, 4 in error.
+        ''' </summary>
+        Public Shared Function GetImageIndex(ByVal objEditFlag As DataObjectV401.Device.Common.CEnumDefine.EEditFlag) As Integer
+            Select Case objEditFlag
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return 1
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return 2
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return 3
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return 4
+            End Select
+            Return 0
+        End Function
+
+        Public Shared Function GetImageIndex(ByVal objTrackInfo As DataObjectV401.Device.UserAuth.CTrackInfo) As Integer
+            Return GetImageIndex(objTrackInfo.EditFlag)
+        End Function
+
+        Public Shared Function GetImageIndex(ByVal objUserInfo As DataObjectV401.Device.UserAuth.CUserInfo) As Integer
+            Return GetImageIndex(objUserInfo.EditFlag)
+        End Function
+
+        Public Shared Function GetImageIndex(ByVal objServerInfo As DataObjectV401.Device.UserAuth.Parameter.CAuthenticationServerInfo) As Integer
+            Return GetImageIndex(objServerInfo.EditFlag)
+        End Function
 
     End Class
 End Namespace
