@@ -400,7 +400,7 @@ Namespace GUI
         End Sub
         Private Sub UpdateListViewItem(ByVal intFunctionItem As Integer)
             Dim objMFPGroup As GUI.MdiChild.AddressSetting.MfpGroupSetting
-            Dim objMfpProgramKey As GUI.MdiChild.AddressSetting.MfpProgramKeySetting
+            Dim objMfpProgramKey As Object ' MfpProgramKeySetting: out of the build, reached late-bound
             Dim objMfpUserSetting As GUI.MdiChild.AuthSetting.MfpUserSetting
 
             ' A view slot still Nothing is skipped without error. Only 9, 10 and 6 are refreshed.
@@ -415,7 +415,7 @@ Namespace GUI
                         objMFPGroup.GetDataCount()
                         objMFPGroup = Nothing
                     Case 10
-                        objMfpProgramKey = CType(Me.myAbstractMfpView(intFunctionItem), GUI.MdiChild.AddressSetting.MfpProgramKeySetting)
+                        objMfpProgramKey = Me.myAbstractMfpView(intFunctionItem)
                         objMfpProgramKey.ReDispListView()
                         objMfpProgramKey.GetDataCount()
                         objMfpProgramKey = Nothing
@@ -475,21 +475,21 @@ Namespace GUI
 
 
         Public Sub UpDateIpfilteringTree(ByVal objDeviceAdminSetting As DataObjectV401.Device.CDeviceAdminSetting)
-            Dim objMfpAdmissionSetting As MfpAdmissionSetting
-            Dim objMfpRejectionSetting As MfpRejectionSetting
+            Dim objMfpAdmissionSetting As Object ' MfpAdmissionSetting and MfpRejectionSetting: out of the build, reached late-bound
+            Dim objMfpRejectionSetting As Object
 
 
 
             ' Both IP filtering views must already exist in myAbstractMfpView. This method has no
             ' Nothing check before calling them.
-            objMfpAdmissionSetting = CType(Me.myAbstractMfpView(Me.TreeItem_IpFilterAdmission), MfpAdmissionSetting)
+            objMfpAdmissionSetting = Me.myAbstractMfpView(Me.TreeItem_IpFilterAdmission)
             ' ResetObjectToGUI loads the settings before ReviewSubItem, so the sub-items are
             ' reviewed against the new data.
             objMfpAdmissionSetting.ResetObjectToGUI(objDeviceAdminSetting)
             objMfpAdmissionSetting.ReviewSubItem()
             objMfpAdmissionSetting = Nothing
 
-            objMfpRejectionSetting = CType(Me.myAbstractMfpView(Me.TreeItem_IpFilterRejection), MfpRejectionSetting)
+            objMfpRejectionSetting = Me.myAbstractMfpView(Me.TreeItem_IpFilterRejection)
             objMfpRejectionSetting.ResetObjectToGUI(objDeviceAdminSetting)
             objMfpRejectionSetting.ReviewSubItem()
             objMfpRejectionSetting = Nothing

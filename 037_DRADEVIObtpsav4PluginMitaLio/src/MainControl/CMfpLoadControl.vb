@@ -56,7 +56,7 @@ Partial Public Class CMfpLoadControl
         If Not loadConfig Is Nothing Then
             If loadConfig.DoLoad = True Then
                 If m_DeviceManagementInfo.SuperRestoreInfo.Enable = True Then
-                    Dim _SuperRestoreControl As New GUI.Main.SuperRestore.CSuperRestoreControl(m_DeviceManagementInfo, m_MitaLio.LogFolderPath, m_MitaLio.DataFolderPath, m_MitaLio.HelpFolderPath)
+                    Dim _SuperRestoreControl As New MainControl.SuperRestore.CSuperRestoreControl(m_DeviceManagementInfo, m_MitaLio.LogFolderPath, m_MitaLio.DataFolderPath, m_MitaLio.HelpFolderPath)
                     If _SuperRestoreControl.Init(m_MitaLio.DataFolderPath, m_MitaLio.CryptoKey) = True Then
                         ' A failed restore or one still left enabled returns Nothing, so the
                         ' caller gets no form to show.
@@ -154,9 +154,9 @@ Partial Public Class CMfpLoadControl
         With Me.m_Device
             ' Defaults and validation must come before the copies, so DeviceData and DeviceDataB01
             ' start from the same validated state as DeviceDataB02.
-            .DeviceDataB02.SettingDefaultCollection()
+            Utility.CCommon.SettingDefaultCollection(.DeviceDataB02)
 
-            .DeviceDataB02.AllValidator(Me.m_Device)
+            Utility.CCommon.AllValidator(.DeviceDataB02, Me.m_Device)
             Me.m_Device.DeviceData = .DeviceDataB02.Copy
             Me.m_Device.DeviceDataB01 = .DeviceDataB02.Copy
         End With
@@ -172,6 +172,20 @@ Partial Public Class CMfpLoadControl
     ''' MFPからデータを取得する場合に実行
     ''' </summary>
     ''' <remarks></remarks>
+    ''' <summary>
+    ''' Reads from the local file when the device is managed from one, else from the device.
+    ''' </summary>
+    Private Function executeLoad() As Boolean
+        If m_DeviceManagementInfo.IsLocalFileManagement Then
+            loadLocalMfpInfoV4()
+            AddHandler OnNextLocal, AddressOf m_Parent.OnNextProgress
+            RaiseEvent OnNextLocal(100)
+        Else
+            loadMfpInfo()
+        End If
+        Return m_LoadResult
+    End Function
+
     Private Sub loadMfpInfo()
         Dim _LoadController As SdkLibV401.PublicInterface.CLoadController
         Try
@@ -208,7 +222,7 @@ Partial Public Class CMfpLoadControl
                 ' None and OverInspectLogLimit show no dialog. Any other code shows one, and the
                 ' open API error "GeneralOverInspectLogLimit" picks its own message.
                 Select Case Me.m_LastError
-                    Case SdkLibV401.ComSequence.CSdkSequence.ESDKLIBERROR.None
+                    Case SdkLibV401.ComSequence.CSdkSequence.ESDKLIBERROR.NO_ERROR
                     Case SdkLibV401.ComSequence.CSdkSequence.ESDKLIBERROR.OverInspectLogLimit
                     Case Else
                         '初回読込時のエラーは表示を行う
@@ -240,7 +254,7 @@ Partial Public Class CMfpLoadControl
 
         If (m_Device Is Nothing = False) Then
             Me.m_LoadResult = True
-            Me.m_LastError = SdkLibV401.ComSequence.CSdkSequence.ESDKLIBERROR.None
+            Me.m_LastError = SdkLibV401.ComSequence.CSdkSequence.ESDKLIBERROR.NO_ERROR
         End If
     End Sub
 
@@ -268,7 +282,7 @@ Partial Public Class CMfpLoadControl
             ' successful.
             ChgDecimalpoint(m_Device)
             Me.m_LoadResult = True
-            Me.m_LastError = SdkLibV401.ComSequence.CSdkSequence.ESDKLIBERROR.None
+            Me.m_LastError = SdkLibV401.ComSequence.CSdkSequence.ESDKLIBERROR.NO_ERROR
         Else
             ' Unlike loadLocalMfpInfo, a missing file result explicitly marks the load as failed.
             Me.m_LoadResult = False

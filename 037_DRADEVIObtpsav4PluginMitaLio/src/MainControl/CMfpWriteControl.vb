@@ -74,8 +74,8 @@ Partial Public Class CMfpWriteControl
             ' Same default, validate and copy order as after a load, so all three data sets match
             ' what was written.
             With Me.m_Device
-                .DeviceDataB02.SettingDefaultCollection()
-                .DeviceDataB02.AllValidator(Me.m_Device)
+                Utility.CCommon.SettingDefaultCollection(.DeviceDataB02)
+                Utility.CCommon.AllValidator(.DeviceDataB02, Me.m_Device)
                 Me.m_Device.DeviceData = .DeviceDataB02.Copy
                 Me.m_Device.DeviceDataB01 = .DeviceDataB02.Copy
             End With
@@ -95,6 +95,20 @@ Partial Public Class CMfpWriteControl
     ''' ローカルファイルへの書き込みを行う。
     ''' </summary>
     ''' <remarks></remarks>
+    ''' <summary>
+    ''' Writes to the local file when the device is managed from one, else to the device.
+    ''' </summary>
+    Private Function executeWrite() As Boolean
+        If m_DeviceManagementInfo.IsLocalFileManagement Then
+            writeMfpToFile()
+            AddHandler OnNextLocal, AddressOf m_Parent.OnNextProgress
+            RaiseEvent OnNextLocal(100)
+        Else
+            writeMfpInfo()
+        End If
+        Return m_LoadResult
+    End Function
+
     Private Sub writeMfpToFile()
         ' m_LoadResult holds the write result, but the file is reloaded either way. If the reload
         ' yields Nothing, m_Device becomes Nothing.

@@ -401,9 +401,9 @@ Namespace Utility
                                 Continue For
                             End If
                             objPasteAbbr = objOriginalAbbr.Copy()
-                        ' Guest entries are never pasted, and neither are send modes that no case
+                        ' Box entries are never pasted, and neither are send modes that no case
                         ' handles, because objPasteAbbr stays Nothing.
-                        Case CEnumDefine.SendModeType.Guest
+                        Case CEnumDefine.SendModeType.Box
                         Case CEnumDefine.SendModeType.SipFax
                             If (False = objParameterInfo.IsSupportSipFax(objMyDeviceInfo)) Then
                                 Continue For

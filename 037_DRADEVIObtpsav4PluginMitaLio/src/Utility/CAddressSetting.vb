@@ -45,7 +45,7 @@ Namespace Utility
             ' original collection. The original collection must be in the same order and hold at
             ' least as many items.
             Dim nCount As Integer = 0
-            Dim objAbbr As CAbbr
+            Dim objAbbr As DataObjectV401.Device.Address.CAbbr
 
             '***************************************************************************
             '*   Default Data Setting
@@ -59,7 +59,7 @@ Namespace Utility
                         '***************************************************************************
                         '*   error data
                         '***************************************************************************
-                        .SetDefault()
+                        .SetDefault(False)
 
                         '***************************************************************************
                         '*   edit flag
@@ -80,15 +80,15 @@ Namespace Utility
                         '***************************************************************************
                         '*   setting data
                         '***************************************************************************
-                        .SetDefault()
+                        .SetDefault(False)
 
                         '***************************************************************************
                         '*   edit flag
                         '***************************************************************************
                         Select Case .EditFlag
                             ' An entry never edited before is marked new. Any other flag becomes
-                            ' eUpdate.
-                            Case CEnumDefine.EEditFlag.eNone
+                            ' Modified.
+                            Case CEnumDefine.EEditFlag.Registered
                                 .EditFlag = CEnumDefine.EEditFlag.Appended
 
                             Case Else
@@ -113,7 +113,7 @@ Namespace Utility
             ' Same index pairing with the original group collection as for Abbr. The original must
             ' be at least as long.
             Dim nCount As Integer = 0
-            Dim objGroupAbbr As CGroupAbbr
+            Dim objGroupAbbr As DataObjectV401.Device.Address.CGroupAbbr
 
             '***************************************************************************
             '*   default setting
@@ -126,7 +126,7 @@ Namespace Utility
                         '***************************************************************************
                         '*   error data
                         '***************************************************************************
-                        .SetDefault()
+                        .SetDefault(False)
 
                         '***************************************************************************
                         '*   edit flag
@@ -143,13 +143,13 @@ Namespace Utility
                         '***************************************************************************
                         '*   setting data
                         '***************************************************************************
-                        .SetDefault()
+                        .SetDefault(False)
 
                         '***************************************************************************
                         '*   edit flag
                         '***************************************************************************
                         Select Case .EditFlag
-                            Case CEnumDefine.EEditFlag.eNone
+                            Case CEnumDefine.EEditFlag.Registered
                                 .EditFlag = CEnumDefine.EEditFlag.Appended
 
                             Case Else
@@ -174,7 +174,7 @@ Namespace Utility
             ' Same index pairing with the original program key collection. The original must be at
             ' least as long.
             Dim nCount As Integer = 0
-            Dim objProgramKey As CProgramKey
+            Dim objProgramKey As DataObjectV401.Device.Address.CProgramKey
 
             '***************************************************************************
             '*   default Data setting
@@ -187,7 +187,7 @@ Namespace Utility
                         '***************************************************************************
                         '*   error data
                         '***************************************************************************
-                        .SetDefault()
+                        .SetDefault(False)
 
                         '***************************************************************************
                         '*   edit flag
@@ -204,13 +204,13 @@ Namespace Utility
                         '***************************************************************************
                         '*   setting data
                         '***************************************************************************
-                        .SetDefault()
+                        .SetDefault(False)
 
                         '***************************************************************************
                         '*   edit flag
                         '***************************************************************************
                         Select Case .EditFlag
-                            Case CEnumDefine.EEditFlag.eNone
+                            Case CEnumDefine.EEditFlag.Registered
                                 .EditFlag = CEnumDefine.EEditFlag.Appended
 
                             Case Else

@@ -51,7 +51,7 @@ Namespace Utility
             ' Only UserAndTrack counts. Every other simple mode, including any unlisted value,
             ' gives False.
             Select Case objAuthSetting.SimpleAuthenticateMode
-                Case DataObjectV401.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAndTrack
+                Case DataObjectV401.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
             End Select
 

@@ -15,10 +15,10 @@ Namespace Utility
             ' The ByRef parameter is not reassigned here; each call only receives one member
             ' collection or setting of the device data.
             With objDeviceData
-                Address.CProgramKey.SettingDefaultCollection(.Address.ProgramKeyCollection)
-                Authentication.CTrack.SettingDefaultCollection(.Authentication.TrackCollection)
-                Authentication.CUser.SettingDefaultCollection(.Authentication.UserCollection)
-                DeviceAdmin.CAdmin.SettingDefaultCollection(.DeviceAdminSetting)                                                        'デフォルト value　を設定
+                CProgramKey.SettingDefaultCollection(.Address.ProgramKeyCollection)
+                CTrack.SettingDefaultCollection(.Authentication.TrackCollection)
+                CUser.SettingDefaultCollection(.Authentication.UserCollection)
+                CAdmin.SettingDefaultCollection(.DeviceAdminSetting)                                                        'デフォルト value　を設定
 
             End With
         End Sub
@@ -37,7 +37,7 @@ Namespace Utility
             ' unadjusted tracks.
             With objDeviceData
                 '事前にTrackを調整
-                Authentication.CTrack.AllValidator( _
+                CTrack.AllValidator( _
                     .Authentication.AuthSetting, _
                     .DeviceAdminSetting.PermanentSetting.Security, _
                     .Authentication.TrackCollection, _
@@ -45,11 +45,11 @@ Namespace Utility
 
                 ' The previous values from DeviceDataB02 are passed alongside the edited ones, as
                 ' with tracks, so both calls need that data to be present.
-                Authentication.CUser.AllValidator( _
+                CUser.AllValidator( _
                     .Authentication.AuthSetting, _
                     .DeviceAdminSetting.PermanentSetting.Security, _
                     .Authentication.TrackCollection, _
-                    Authentication.CUser.IsVisibleTrackSetting(objDeviceInfo), _
+                    CUser.IsVisibleTrackSetting(objDeviceInfo), _
                     .Authentication.UserCollection, _
                     objDeviceInfo.DeviceDataB02.Authentication.UserCollection, _
                     .DeviceAdminSetting.PermanentSetting.AuthDeviceSetting) '権限の調整

@@ -479,7 +479,7 @@ Public Class CProgramKey
                                 Case v4.DataObjectV401.Device.Common.CEnumDefine.TargetModelType.color
                                     .Add(New BizCommon.Combo.CComboBoxListItem("Pdf", _
                                                                             Library.CResource.GetResource("ScanFaxType_Pdf", "", "")))
-                                Case v4.DataObjectV401.Device.Common.CEnumDefine.TargetModelType.black
+                                Case v4.DataObjectV401.Device.Common.CEnumDefine.TargetModelType.Monochrome
                                     .Add(New BizCommon.Combo.CComboBoxListItem("Tiff", _
                                                                             Library.CResource.GetResource("FaxIfaxType_Tiff", "", "")))
                             End Select
@@ -1994,7 +1994,7 @@ Public Class CProgramKey
                                                                Library.CResource.GetResource("SizeCode_In3x5", "", "")))
                     .Add(New BizCommon.Combo.CComboBoxListItem("In225x325", _
                                                                Library.CResource.GetResource("SizeCode_In225x325", "", "")))
-                Case MarketAreaType.export
+                Case MarketAreaType.Europe
                     .Add(New BizCommon.Combo.CComboBoxListItem("PostCard4x6", _
                                                                Library.CResource.GetResource("SizeCode_PostCard4x6", "", "")))
                     .Add(New BizCommon.Combo.CComboBoxListItem("9x13", _

@@ -46,7 +46,7 @@ Namespace Utility
         ''' </summary>
         Public Shared Function Validator(ByRef objUserInfo As CUserInfo _
                                         , ByVal objSecurity As CSecurity _
-                                        , ByVal objAuthSetting As CAuthSetting _
+                                        , ByVal objAuthSetting As DataObjectV401.Device.UserAuth.CAuthSetting _
                                         , ByVal intListIndex As Integer _
                                         , ByVal objUserCollection As CUserInfoCollection _
                                         , ByVal objTrackCollection As CTrackInfoCollection _
@@ -273,7 +273,7 @@ Namespace Utility
         ''' </remarks>
         Public Shared Sub ImportDataValidator(ByVal objUserCollection As CUserInfoCollection _
                                             , ByVal objSecurity As CSecurity _
-                                            , ByVal objAuthSetting As CAuthSetting _
+                                            , ByVal objAuthSetting As DataObjectV401.Device.UserAuth.CAuthSetting _
                                             , ByVal objTrackCollection As CTrackInfoCollection _
                                             , ByVal blnDoTrackSetting As Boolean _
                                             , ByVal objDeviceInfo As CAuthDeviceSetting)
@@ -317,7 +317,7 @@ Namespace Utility
         ''' </remarks>
         Public Shared Sub AllValidator(ByVal objUserCollection As CUserInfoCollection _
                                      , ByVal objSecurity As CSecurity _
-                                     , ByVal objAuthSetting As CAuthSetting _
+                                     , ByVal objAuthSetting As DataObjectV401.Device.UserAuth.CAuthSetting _
                                      , ByVal objTrackCollection As CTrackInfoCollection _
                                      , ByVal blnDoTrackSetting As Boolean _
                                      , ByVal objDeviceInfo As CAuthDeviceSetting)
@@ -358,7 +358,7 @@ Namespace Utility
         ''' <param name="objDeviceInfo"></param>
         ''' <remarks>
         ''' </remarks>
-        Public Shared Sub AllValidator(ByVal objAuthSetting As CAuthSetting _
+        Public Shared Sub AllValidator(ByVal objAuthSetting As DataObjectV401.Device.UserAuth.CAuthSetting _
                                      , ByVal objSecurity As CSecurity _
                                      , ByVal objTrackCollection As CTrackInfoCollection _
                                      , ByVal blnDoTrackSetting As Boolean _
@@ -413,7 +413,7 @@ Namespace Utility
         Public Shared Function IsDuplicate(ByVal objUserInfo As CUserInfo _
                                         , ByVal intListIndex As Integer _
                                         , ByVal objUserDataCollection As CUserInfoCollection _
-                                        , ByVal objAuthSetting As CAuthSetting) As Boolean
+                                        , ByVal objAuthSetting As DataObjectV401.Device.UserAuth.CAuthSetting) As Boolean
             ' Under server authentication, names are never reported as duplicates.
             If objAuthSetting.AuthMode.AuthType = "Server" Then
                 Return False
@@ -954,7 +954,7 @@ Namespace Utility
         Public Shared Function IsDuplicate_IcCard(ByVal objUserInfo As CUserInfo _
                                         , ByVal intListIndex As Integer _
                                         , ByVal objUserDataCollection As CUserInfoCollection _
-                                        , ByVal objAuthSetting As CAuthSetting) As Boolean
+                                        , ByVal objAuthSetting As DataObjectV401.Device.UserAuth.CAuthSetting) As Boolean
             ' Only live entries registered with card authentication and non-empty card data count.
             ' Data and card type must match exactly, so letter case matters here, unlike the
             ' upper-cased search in Validator. objUserInfo's own auth method is not checked.

@@ -352,11 +352,7 @@ Namespace GUI.Main
             End If
             If Not result Then Return
             Me.TargetDevice = device
-            For Each child As AbstractMfpView In m_Views
-                If child IsNot Nothing Then CObj(child).DispListView()
-            Next
-            m_ParameterInfo.UpdateTree(device)
-            SetMenuEnabled()
+            BuildFunctionTree()
         End Sub
 
         ''' <summary>

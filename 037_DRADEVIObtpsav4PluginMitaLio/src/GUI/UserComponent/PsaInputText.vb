@@ -19,6 +19,19 @@ Namespace GUI.UserComponent
             container.Add(Me)
         End Sub
 
+        ''' <summary>The hint the forms designer gives the input.</summary>
+        Public Property SupplementText() As String = ""
+
+        ''' <summary>Whether the text is shown only.</summary>
+        Public Property TextReadOnly() As Boolean
+            Get
+                Return Me.ReadOnly
+            End Get
+            Set(ByVal value As Boolean)
+                Me.ReadOnly = value
+            End Set
+        End Property
+
         ''' <summary>
         ''' The input takes at most the define item's MaxLength characters; a multi-line one wraps.
         ''' The necessary label shows where the item must be filled in.

@@ -18,6 +18,9 @@ Namespace GUI.Main
             CardTypeSsfc
             CardTypeFcfCampus
             CardTypeFcfGeneral
+            ' The two vein readers plug-in 037 tells apart (AU-101, AU-102).
+            BiometricAuth101
+            BiometricAuth102
         End Enum
 
         Public Enum SecurityLevelType

@@ -133,6 +133,10 @@ Partial Public MustInherit Class CSdkSequence
         DEVICE_LOCK = 67
         NOT_SUPPORT_DEVICE = 68
         UNKNOWN = 69
+#If SDKLIBV401 Then
+        ' The device's inspect log is full (open API error GeneralOverInspectLogLimit); plug-in 037 shows no dialog for it.
+        OverInspectLogLimit = 70
+#End If
     End Enum
 
     Public Delegate Sub OnProgressEventEventHandler(ByVal hostAddress As String, ByVal progressValue As Double)

@@ -194,5 +194,27 @@ Public Class AuthRestoreConfirmPanel
         Return ret
     End Function
 
+    ''' <summary>
+    ''' Lists what the restore writes: the auth mode, and the user and track counts where the
+    ''' mode has users or tracks.
+    ''' </summary>
+    Private Sub setListView()
+        Dim objAuthentication As DataObjectV401.Device.CAuthentication = Me.m_AuthRestoreSetting.Device.DeviceData.Authentication
+        Dim intMax, intEntry, intEmpty, intError As Integer
+
+        Me.lstRestoreData.Columns.Add("", 220)
+        Me.lstRestoreData.Columns.Add("", 320)
+        Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("ListColumn_AuthModeSetting", "", ""), objAuthentication.AuthSetting.SimpleAuthenticateMode.ToString()}))
+        If Me.IsAuthSettingNone(objAuthentication.AuthSetting) Then Return
+        If Me.DoUserSetting(objAuthentication.AuthSetting) Then
+            Utility.CUser.DataCount(objAuthentication, intMax, intEntry, intEmpty, intError)
+            Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("GUI.Main.AuthRestore.UserCount", "", ""), intEntry.ToString()}))
+        End If
+        If Me.DoTrackSetting(objAuthentication.AuthSetting) Then
+            Utility.CTrack.DataCount(objAuthentication, intMax, intEntry, intEmpty, intError)
+            Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("GUI.Main.AuthRestore.TrackCount", "", ""), intEntry.ToString()}))
+        End If
+    End Sub
+
 End Class
 End Namespace

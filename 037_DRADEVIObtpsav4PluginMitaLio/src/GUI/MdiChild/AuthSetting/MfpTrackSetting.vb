@@ -161,7 +161,7 @@ Partial Public Class MfpTrackSetting
                 Case 5 'カラースキャン"
                     Return m_ParameterInfo.GetFunctionEnabled(.TrackSetting.ColorSend.IsSend)
                 Case 6 '"総合台数制限"
-                    Return m_ParameterInfo.GetCounterLimit(.TrackSetting.TotalPrint.IsLimitOn, .TrackSetting.TotalPrint.Limit, .TrackCounter.TotalCounter)
+                    Return m_ParameterInfo.GetCounterLimit(.TrackSetting.TotalPrint.IsLimitOn, .TrackSetting.TotalPrint.Limit, .TrackCounter.TotalCounter(False))
                 Case 7 '"カラー台数制限"
                     ' The colour and mono counters take the UserAndTrack setting to pick their
                     ' value.
@@ -207,7 +207,7 @@ Partial Public Class MfpTrackSetting
             ' index.
             .ListViewItemSorter = Nothing
             'データが設定されているitemをリストビューに追加
-            For Each objTrackInfo In m_DeviceInfo.DeviceData.Authentication.TrackCollection.Collection
+            For Each objTrackInfo In m_DeviceInfo.DeviceData.Authentication.TrackCollection
 
                 '2008.06.06 データを部分的にチェックしない様に修正
                 If IsView(objTrackInfo) = False Then GoTo ContinueForEach

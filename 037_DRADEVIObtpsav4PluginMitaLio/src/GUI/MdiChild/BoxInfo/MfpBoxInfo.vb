@@ -75,9 +75,9 @@ Public Class MfpBoxInfo
         ' One sort mode per list column, indexed by column position, so four columns are expected;
         ' column 0 sorts as date/time and the rest as ASCII text.
         myColumnModes(0) = bt.psa.v2.Library.GUI.ListViewLibrary.CListViewComparer.EComparerMode.DateTime
-        myColumnModes(1) = bt.psa.v2.Library.GUI.ListViewLibrary.CListViewComparer.EComparerMode.TextASCII
-        myColumnModes(2) = bt.psa.v2.Library.GUI.ListViewLibrary.CListViewComparer.EComparerMode.TextASCII
-        myColumnModes(3) = bt.psa.v2.Library.GUI.ListViewLibrary.CListViewComparer.EComparerMode.TextASCII
+        myColumnModes(1) = bt.psa.v2.Library.GUI.ListViewLibrary.CListViewComparer.EComparerMode.[String]
+        myColumnModes(2) = bt.psa.v2.Library.GUI.ListViewLibrary.CListViewComparer.EComparerMode.[String]
+        myColumnModes(3) = bt.psa.v2.Library.GUI.ListViewLibrary.CListViewComparer.EComparerMode.[String]
     End Sub
 #End Region
 

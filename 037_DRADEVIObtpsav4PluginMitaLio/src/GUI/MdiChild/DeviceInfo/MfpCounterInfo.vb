@@ -94,7 +94,7 @@ Public Class MfpCounterInfo
         Dim objLvi As ListViewItem = Me.lstCounter.Items.Add(strTotalCounterTypeText)
         objLvi.SubItems.Add(strTotalCounter)
         objLvi.SubItems.Add(strTotalCounterUnit)
-        objLvi.SubItems.Add(objTotalCounterinfoList.GetByType(Device.AdminInfo.Counter.CTotalCounterInfoList.ETotalCounterType2.TotalCounter).ToString())
+        objLvi.SubItems.Add(objTotalCounterinfoList.GetByType(Device.AdminInfo.Counter.CTotalCounterInfoList.ETotalCounterType2.Total).ToString())
 
         ' 総合計：両面カウンタ
         objLvi = Me.lstCounter.Items.Add("")

@@ -83,19 +83,19 @@ Public Class MfpDeviceInfo
         ' stay below that list's image count. Any status not listed falls back to 0, the same icon
         ' as NORMAL and READY.
         Select Case currentStatus
-            Case CPrinterStatus.EDevicePrinterStatus.AD_COVER_OPEN '// Ａ／Ｄモジュールカバー　開放中
+            Case CPrinterStatus.EDevicePrinterStatus.Attention '// Ａ／Ｄモジュールカバー　開放中
                 Return 0
-            Case CPrinterStatus.EDevicePrinterStatus.AUTO_FEEDER_COVER_OPEN '// ＡＤＦカバー　開放中
+            Case CPrinterStatus.EDevicePrinterStatus.Fatal '// ＡＤＦカバー　開放中
                 Return 0
-            Case CPrinterStatus.EDevicePrinterStatus.INITIALIZING '// 初期化中
+            Case CPrinterStatus.EDevicePrinterStatus.NotReady '// 初期化中
                 Return 2
-            Case CPrinterStatus.EDevicePrinterStatus.OFFLINE_BY_COVER_OPEN '// カバー開放でオフライン中
+            Case CPrinterStatus.EDevicePrinterStatus.Error1 '// カバー開放でオフライン中
                 Return 2
-            Case CPrinterStatus.EDevicePrinterStatus.OFFLINE_BY_ERROR '// エラーによるオフライン
+            Case CPrinterStatus.EDevicePrinterStatus.Error2 '// エラーによるオフライン
                 Return 2
-            Case CPrinterStatus.EDevicePrinterStatus.NORMAL '// 正常
+            Case CPrinterStatus.EDevicePrinterStatus.Unknown '// 正常
                 Return 0
-            Case CPrinterStatus.EDevicePrinterStatus.WARNING '// 警告
+            Case CPrinterStatus.EDevicePrinterStatus.Caution '// 警告
                 Return 1
             Case CPrinterStatus.EDevicePrinterStatus.READY '// レディー
                 Return 0
@@ -114,19 +114,19 @@ Public Class MfpDeviceInfo
         Select Case currentStatus
             ' This mirrors the printer mapping case for case, so a change to one should be made to
             ' both.
-            Case CScannerStatus.EDeviceScannerStatus.AD_COVER_OPEN ' ＡＤＦカバーオープン
+            Case CScannerStatus.EDeviceScannerStatus.Attention ' ＡＤＦカバーオープン
                 Return 0
-            Case CScannerStatus.EDeviceScannerStatus.AUTO_FEEDER_COVER_OPEN ' ＡＤＦカバーオープン
+            Case CScannerStatus.EDeviceScannerStatus.Fatal ' ＡＤＦカバーオープン
                 Return 0
-            Case CScannerStatus.EDeviceScannerStatus.INITIALIZING ' 初期中
+            Case CScannerStatus.EDeviceScannerStatus.NotReady ' 初期中
                 Return 2
-            Case CScannerStatus.EDeviceScannerStatus.OFFLINE_BY_COVER_OPEN ' カバーオープン
+            Case CScannerStatus.EDeviceScannerStatus.Error1 ' カバーオープン
                 Return 2
-            Case CScannerStatus.EDeviceScannerStatus.OFFLINE_BY_ERROR ' エラーによるオフライン
+            Case CScannerStatus.EDeviceScannerStatus.Error2 ' エラーによるオフライン
                 Return 2
-            Case CScannerStatus.EDeviceScannerStatus.NORMAL ' 正常
+            Case CScannerStatus.EDeviceScannerStatus.Unknown ' 正常
                 Return 0
-            Case CScannerStatus.EDeviceScannerStatus.WARNING ' 警告
+            Case CScannerStatus.EDeviceScannerStatus.Caution ' 警告
                 Return 1
             Case CScannerStatus.EDeviceScannerStatus.READY ' レディ
                 Return 0

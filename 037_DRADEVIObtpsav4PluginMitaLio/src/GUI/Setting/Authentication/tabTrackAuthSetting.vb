@@ -355,7 +355,7 @@ Namespace GUI.Setting.Authentication
                     ' A setting value of 0 or less, including the initial -1, leaves that item's
                     ' limit unchanged.
                     If mySettingValueTotal > 0 Then
-                        blnFlgTotal = SetLimitSetting(.TotalPrint.IsLimitOn, .TotalPrint.Limit, mySettingValueTotal, .TotalPrint.LimitValue, objTrackInfo.TrackCounter.TotalCounter, myLimitMaxTotal, blnSwitchClear)
+                        blnFlgTotal = SetLimitSetting(.TotalPrint.IsLimitOn, .TotalPrint.Limit, mySettingValueTotal, .TotalPrint.LimitValue, objTrackInfo.TrackCounter.TotalCounter(False), myLimitMaxTotal, blnSwitchClear)
                     End If
 
                     If mySettingValueColor > 0 Then

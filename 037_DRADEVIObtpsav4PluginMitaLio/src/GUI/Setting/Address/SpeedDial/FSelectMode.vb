@@ -136,6 +136,23 @@ Public Class FSelectMode
         ctlSendGroup_SetEnable()
     End Sub
 
+    ''' <summary>
+    ''' Offers only the send modes the device supports (the speed dial has no send group).
+    ''' </summary>
+    Private Sub ctlSendGroup_SetEnable()
+        With ctlSendMode
+            .EmailEnabled = myParameterInfo.IsSupportEmail(myDeviceInfo)
+            .FtpEnabled = myParameterInfo.IsSupportFtp(myDeviceInfo, "")
+            .SmbEnabled = myParameterInfo.IsSupportSmb(myDeviceInfo, "")
+            .WebDavEnabled = myParameterInfo.IsSupportWebDAV(myDeviceInfo)
+            .FaxEnabled = myParameterInfo.IsSupportFax(myDeviceInfo, "")
+            .BoxEnabled = myParameterInfo.IsSupportBox(myDeviceInfo)
+            .IfaxEnabled = myParameterInfo.IsSupportIfax(myDeviceInfo)
+            .SipFaxEnabled = myParameterInfo.IsSupportSipFax(myDeviceInfo)
+            .IPAddressFaxEnabled = myParameterInfo.IsSupportIPAddressFax(myDeviceInfo)
+        End With
+    End Sub
+
 
 #End Region
 
@@ -186,9 +203,9 @@ Public Class FSelectMode
         ' 宛先項目の使用可不可チェック
         ' イベントのコントロールではないためSelect分の中のコントロールは手動で制御
         Select Case sendModeType
-            ' Only box fax and network fax make the target machine model editable.
-            Case CEnumDefine.SendModeType.BOX_FAX, _
-                 CEnumDefine.SendModeType.NETWORK_FAX
+            ' Only SIP fax and IP address fax make the target machine model editable.
+            Case CEnumDefine.SendModeType.SipFax, _
+                 CEnumDefine.SendModeType.IPAddressFax
 
                 ctlTargetModel.Enabled = True
             Case Else

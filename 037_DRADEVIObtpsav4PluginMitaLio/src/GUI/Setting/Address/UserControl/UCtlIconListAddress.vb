@@ -182,7 +182,7 @@ Namespace GUI.Setting.Address.UserControl
                                 index = IMAGE_INDEX_ProgramIPAddressFax
                             Case SendModeType.Abbr
                                 index = IMAGE_INDEX_ProgramAbbr
-                            Case SendModeType.Group
+                            Case SendModeType.GroupAbbr
                                 index = IMAGE_INDEX_ProgramGroup
                             Case SendModeType.WebDav
                                 index = IMAGE_INDEX_ProgramWebDav

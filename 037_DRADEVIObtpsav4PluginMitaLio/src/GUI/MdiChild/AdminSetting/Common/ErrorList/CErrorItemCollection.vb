@@ -6,7 +6,7 @@ Namespace GUI.MdiChild.AdminSetting.Common.ErrorList
 ''' a resource code and a detail message.
 ''' </summary>
 Public Class CErrorItem
-    Public Property AdminType() As Utility.CConst.TypeAdminSetting
+    Public Property AdminType() As CConst.TypeAdminSetting
     Public Property ItemIndex() As Integer
     Public Property ResourceCode() As String = ""
     Public Property DetailMessage() As String = ""
@@ -103,7 +103,7 @@ Public Class CErrorItemCollection
     ''' strResource is reset to "" on entry, but strDetailMessage keeps the caller's value when
     ''' nothing matches.
     ''' </summary>
-    Public Function IsFoundError(ByVal enmAdminType As Utility.CConst.TypeAdminSetting, _
+    Public Function IsFoundError(ByVal enmAdminType As CConst.TypeAdminSetting, _
     ByRef strResource As String, ByRef strDetailMessage As String, ByVal intArrayPoint As Integer) As Boolean
         Dim intPointer As Integer
         strResource = ""
@@ -125,11 +125,11 @@ Public Class CErrorItemCollection
         Dim intPointer As Integer
         ' The result stays REGIST_EDIT unless an error's setting and index map to enmTreeNodeType,
         ' which makes it UPDATE.
-        GetEditFlag = CEnumDefine.EEditFlag.Registered
+        GetEditFlag = CEnumDefine.EEditFlag.REGIST_EDIT
         For intPointer = 0 To Count - 1
             With Item(intPointer)
                 If CControl.GetTreeType(.AdminType, .ItemIndex) = enmTreeNodeType Then
-                    Return CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.UPDATE
                 End If
             End With
         Next
