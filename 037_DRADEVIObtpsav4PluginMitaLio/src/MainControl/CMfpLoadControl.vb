@@ -81,6 +81,8 @@ Partial Public Class CMfpLoadControl
         End If
 
         Dim ResultForm As New GUI.Main.FDeviceView(m_MitaLio)
+        ' The window is the parent the title below and the later loads report to.
+        Me.m_Parent = ResultForm
 
         'デバイスマネージメント情報格納
         ResultForm.LogFolderPath = m_LogFolderPath
