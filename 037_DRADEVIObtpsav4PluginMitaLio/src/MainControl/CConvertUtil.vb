@@ -91,6 +91,8 @@ Namespace MainControl
 
             For cnt As Integer = 0 To sourceList.Count - 1
                 loadConfig = New DeviceManagement.CLoadConfig()
+                ' Only the functions that both enums name are kept, as in 172's (the host names more).
+                If Not [Enum].IsDefined(GetType(DeviceManagement.CEnumDefine.EFunction), sourceList.Item(cnt).FunctionKind.ToString) Then Continue For
                 loadConfig.FunctionKind = CType([Enum].Parse(GetType(DeviceManagement.CEnumDefine.EFunction), sourceList.Item(cnt).FunctionKind.ToString), DeviceManagement.CEnumDefine.EFunction)
                 loadConfig.CanOperate = sourceList.Item(cnt).CanOperate
                 loadConfig.DoLoad = sourceList.Item(cnt).DoLoad
