@@ -124,4 +124,37 @@ Public Class Plugin037Tests
         Assert.Equal({"Sales", "Support", "Accounts"}, Registered(opened.TargetDevice.DeviceData.Address.AbbrCollection))
     End Sub
 
+    ''' <summary>Answers the backup import's file dialog with the file and its key prompt with the key.</summary>
+    Private Shared Sub ChooseBackup(ByVal dialog As Form, ByVal fileName As String, ByVal key As String)
+        Dim owner As Reflection.FieldInfo = dialog.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If owner IsNot Nothing AndAlso TypeOf owner.GetValue(dialog) Is FileDialog Then
+            For Each box As Control In dialog.Controls
+                If box.GetType() Is GetType(ComboBox) AndAlso CType(box, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then box.Text = fileName
+            Next
+        ElseIf dialog.Name = "FInputCryptoKey" Then
+            Find(Of TextBox)(dialog, "txtKey").Text = key
+        End If
+    End Sub
+
+    <Fact>
+    Public Sub AddressBookImportedFromABackupFileWithItsKeyOnly()
+        ' The backup: the device's data as loaded (which the import reads) with one speed dial renamed,
+        ' exported with the plug-in's key.
+        Dim plugin As CMitaLio = NewPlugin()
+        Dim view As FDeviceView = Open(plugin)
+        Dim backup As String = Path.Combine(m_Folder, "backup.bin")
+        view.TargetDevice.DeviceDataB02.Address.AbbrCollection(1).Name = "Imported desk"
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, backup, CryptoKey))
+
+        Dim wrongKey As FDeviceView = Open(NewPlugin())
+        ShowFunction(wrongKey, CMitaLioTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Answering(Sub() ClickMenu(wrongKey, "MenuItem_0_3_0"), Sub(dialog) ChooseBackup(dialog, backup, "wrong key"))
+        Assert.DoesNotContain("Imported desk", wrongKey.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).Select(Function(a) a.Name))
+
+        Dim rightKey As FDeviceView = Open(NewPlugin())
+        ShowFunction(rightKey, CMitaLioTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Answering(Sub() ClickMenu(rightKey, "MenuItem_0_3_0"), Sub(dialog) ChooseBackup(dialog, backup, CryptoKey))
+        Assert.Contains("Imported desk", rightKey.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).Select(Function(a) a.Name))
+    End Sub
+
 End Class
