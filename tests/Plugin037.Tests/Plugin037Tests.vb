@@ -18,7 +18,7 @@ Public Class Plugin037Tests
     Private Const Password As String = "12345678"
     Private Const CryptoKey As String = "plugin037-tests"
     Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "Plugin037Tests" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly m_Device As OpenApiDevice.DeviceServer
+    Private m_Device As OpenApiDevice.DeviceServer
     Private ReadOnly m_Views As New List(Of Form)
 
     Public Sub New()
@@ -86,6 +86,10 @@ Public Class Plugin037Tests
 
         Dim abbrView As Form = ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
         Assert.Equal({"Sales", "Support", "Accounts"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
+        ' The users', tracks' and device's pages open on the loaded data.
+        ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
+        ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.DeviceSystemType, "MfpDeviceInfo")
     End Sub
 
     <Fact>
@@ -122,6 +126,35 @@ Public Class Plugin037Tests
         Assert.True(plugin.SaveLocalFile(exported, CryptoKey, Path.Combine(m_Folder, "saved.dat"), CryptoKey))
         Dim opened As FDeviceView = Open(NewPlugin("saved.dat"))
         Assert.Equal({"Sales", "Support", "Accounts"}, Registered(opened.TargetDevice.DeviceData.Address.AbbrCollection))
+    End Sub
+
+    <Fact>
+    Public Sub AuthRestoreWritesTheAuthSettingsBackToTheDevice()
+        ' Account tracks on a device with a hard disk, which the menu item needs; the track counters
+        ' a restore writes back are kept apart.
+        m_Device.Stop()
+        Dim data As New Xml.XmlDocument
+        data.Load(Path.Combine(m_Folder, "device.xml"))
+        data.SelectSingleNode("//Option/Hdd/Installed").InnerText = "true"
+        data.SelectSingleNode("//AuthSetting/AuthMode/AuthType").InnerText = "None"
+        data.SelectSingleNode("//AuthSetting/TrackMode/TrackType").InnerText = "AccountPassword"
+        Dim boxes As Xml.XmlElement = data.CreateElement("UserBoxList")
+        boxes.SetAttribute("List", "BoxInfo")
+        boxes.SetAttribute("Key", "BoxID")
+        data.SelectSingleNode("/Device/Items").AppendChild(boxes)
+        data.SelectSingleNode("/Device/Items").AppendChild(data.CreateElement("TrackCounter"))
+        data.Save(Path.Combine(m_Folder, "device.xml"))
+        m_Device = New OpenApiDevice.DeviceServer(Path.Combine(m_Folder, "device.xml"))
+        m_Device.Start(0)
+
+        Dim view As FDeviceView = Open(NewPlugin())
+        ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
+        Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_6"))
+        Assert.Contains("AuthRestoreWizard", asked)
+
+        ' The restore deleted the device's tracks and registered the window's again.
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"Office", "Lab"}, reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Where(Function(t) t.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(t) t.TrackSetting.TrackName))
     End Sub
 
     ''' <summary>Answers the backup import's file dialog with the file and its key prompt with the key.</summary>
