@@ -182,9 +182,9 @@ Namespace MainControl
                 _Device.DeviceData.Address.ProgramKeyCollection.Item(nCount) = li
             Next nCount
 
-            ' Deleted and Edit both end as Entry. A NoEdited entry is swapped for a fresh CAbbr
-            ' that carries only its AbbrNo and NoEntry, which drops every other field it held.
-            ' Entry and NoEntry entries pass through unchanged.
+            ' Appended and Modified both end as Registered. A Deleted entry is swapped for a fresh CAbbr
+            ' that carries only its AbbrNo and NotRegistered, which drops every other field it held.
+            ' Registered and NotRegistered entries pass through unchanged.
             For nCount = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1
                 Dim li As DataObjectV401.Device.Address.CAbbr = _Device.DeviceData.Address.AbbrCollection.Item(nCount)
 
@@ -194,7 +194,7 @@ Namespace MainControl
                     '--------------------------------------------------------
                     Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                         li.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
-                        ' The SMB update runs only for entries that become Entry. NoEdited entries
+                        ' The SMB update runs only for entries that become Registered. Deleted entries
                         ' are replaced without it.
                         Plugin.MitaLio.Utility.CAddressSetting.UpdateSmbData(li.SendConfiguration.AddressInfo)
 
@@ -234,7 +234,7 @@ Namespace MainControl
             Next nCount
 
             ' Same rule as abbreviations, keyed by KeyNo, with the SMB update on entries that
-            ' become Entry.
+            ' become Registered.
             For nCount = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1
                 Dim li As DataObjectV401.Device.Address.CProgramKey = _Device.DeviceData.Address.ProgramKeyCollection.Item(nCount)
 
@@ -258,7 +258,7 @@ Namespace MainControl
                 _Device.DeviceData.Address.ProgramKeyCollection.Item(nCount) = li
             Next nCount
 
-            ' A reset page keeps only its Index. Pages the wizard creates start as Entry, so this
+            ' A reset page keeps only its Index. Pages the wizard creates start as Registered, so this
             ' pass leaves them as they are.
             For nCount = 0 To _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Count - 1
                 Dim li As DataObjectV401.Device.Address.Parameter.CProgramPageName = _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Item(nCount)
@@ -350,8 +350,8 @@ Namespace MainControl
                 _Device.DeviceData.Authentication.UserCollection.Item(nCount).AuthCounter.AuthNo = (nCount + 1).ToString()
             Next nCount
 
-            ' Private boxes are made only for users still flagged Edit, so this must stay ahead of
-            ' the loop below that turns Edit into Entry. It must also stay after the renumbering,
+            ' Private boxes are made only for users still flagged Modified, so this must stay ahead of
+            ' the loop below that turns Modified into Registered. It must also stay after the renumbering,
             ' since the box name is taken from the new AuthNo. Nothing is created when the auth
             ' type is server.
             If _UserBoxAutoCreate AndAlso Not _Device.DeviceData.Authentication.AuthSetting.AuthMode.IsAuthTypeServer() Then
@@ -399,7 +399,7 @@ Namespace MainControl
                 _Device.DeviceData.Authentication.UserCollection.Item(nCount) = li
             Next nCount
 
-            ' NoEdited tracks are removed, walking backwards for the same reason as the user list.
+            ' Deleted tracks are removed, walking backwards for the same reason as the user list.
             For nCount = _Device.DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
                 Dim li As DataObjectV401.Device.UserAuth.CTrackInfo = _Device.DeviceData.Authentication.TrackCollection.Item(nCount)
                 Select Case li.EditFlag
@@ -423,9 +423,9 @@ Namespace MainControl
                 _Device.DeviceData.Authentication.TrackCollection.Item(nCount).TrackCounter.TrackID = (nCount + 1).ToString
             Next nCount
 
-            ' Unlike users and tracks, NoEdited servers are not removed. Each is replaced by a
+            ' Unlike users and tracks, Deleted servers are not removed. Each is replaced by a
             ' blank entry that keeps only its Index, with IsEntryInfo False, so the list length
-            ' stays the same. Deleted, Edit and Entry end as Entry with IsEntryInfo True.
+            ' stays the same. Appended, Modified and Registered end as Registered with IsEntryInfo True.
             For nCount = 0 To _Device.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Count - 1
                 Dim li As DataObjectV401.Device.UserAuth.Parameter.CAuthenticationServerInfo = _Device.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(nCount)
                 Select Case li.EditFlag
@@ -680,7 +680,7 @@ Namespace MainControl
 
                 'アドレス帳作成
                 addressAbbrData.AbbrNo = (nCount1).ToString("D3")
-                ' Slots start as NoEntry, so the write-time normalisation passes leave them
+                ' Slots start as NotRegistered, so the write-time normalisation passes leave them
                 ' unchanged until they are edited.
                 addressAbbrData.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
@@ -708,7 +708,7 @@ Namespace MainControl
                 programPageData.Index = nCount1.ToString()
                 programPageData.Name = "PAGE" + nCount1.ToString()
                 programPageData.IsEntry = True
-                ' Pages start as Entry rather than NoEntry, with the names "PAGE1" to "PAGE34".
+                ' Pages start as Registered rather than NotRegistered, with the names "PAGE1" to "PAGE34".
                 programPageData.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
                 device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList.Add(programPageData.Copy())
             Next nCount1
