@@ -101,7 +101,7 @@ Namespace Utility
                 With objAbbr
                     If .IsEntry Then
                         ' Only registered entries are checked. A failing entry is marked
-                        ' eEntryError rather than removed.
+                        ' OnError rather than removed.
                         If Not Validator(objAbbr, strErrorResource, sUseBoxID, devDate) Then
                             .EditFlag = CEnumDefine.EEditFlag.OnError
                         End If
@@ -186,7 +186,7 @@ Namespace Utility
             intErrorCount = 0
             For Each objAbbr As DataObjectV401.Device.Address.CAbbr In objAbbrCollection
                 ' None, eEdit and eAdd count as registered. Every other flag, including eDelete
-                ' and eEntryError, counts toward the empty total. Example: 100 slots with 30 such
+                ' and OnError, counts toward the empty total. Example: 100 slots with 30 such
                 ' entries give 70 empty.
                 Select Case objAbbr.EditFlag
                     Case CEnumDefine.EEditFlag.Registered, _
@@ -283,12 +283,12 @@ Namespace Utility
                         objFromData(i).AbbrNo = objToData(j).AbbrNo
                         objToData(j) = DataConvertV401.UnityToUnity.V20toV401.Address.CAbbr.ConvertItem(objFromData(i), Nothing)
                         ' An entry that fails validation is still pasted and counted, but is
-                        ' marked eEntryError so it shows up as an error.
+                        ' marked OnError so it shows up as an error.
                         If Not Validator(objToData(j), strErrorResource, True.ToString, Now.ToString) Then
                             objToData(j).EditFlag = CEnumDefine.EEditFlag.OnError
                         End If
                         ' The search resumes after the slot just filled, so two source entries
-                        ' never land in the same slot. Slots that are not eEmpty are skipped, not
+                        ' never land in the same slot. Slots that are not NotRegistered are skipped, not
                         ' overwritten. Example: start row 2, only slots 2 and 4 empty, 3 sources:
                         ' sources 0 and 1 go to slots 2 and 4, source 2 is dropped, and 2 is
                         ' returned.
@@ -684,7 +684,7 @@ Namespace Utility
         Public Shared Function EmptyDataCount(ByVal objAbbrCollection As DataObjectV401.Device.Address.CAbbrCollection) As Integer
             Dim intEmptyCount As Integer
             ' Unlike DataCount, eDelete counts as used here, so a slot pending deletion is not
-            ' offered as empty, while eEntryError still counts as empty. Example: 10 slots, 3 used
+            ' offered as empty, while OnError still counts as empty. Example: 10 slots, 3 used
             ' and 1 pending delete give 6.
             For Each objAbbr As DataObjectV401.Device.Address.CAbbr In objAbbrCollection
                 Select Case objAbbr.EditFlag

@@ -90,12 +90,12 @@ Namespace Utility
 
             For Each objGroupAbbr As DataObjectV401.Device.Address.CGroupAbbr In objGroupAbbrCollection
                 Select Case objGroupAbbr.EditFlag
-                    ' Only these three flags count as entries; Deleted, AddDeleted and every other
+                    ' Only these three flags count as entries; Deleted, NotRegistered and every other
                     ' flag count as empty.
                     Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified,
                         DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered,
                         DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
-                        'if EditFlag = NoEdit or Edited or Add is entry data, add to intEntryCount
+                        'if EditFlag = Modified or Registered or Appended is entry data, add to intEntryCount
                         intEntryCount += 1
                     Case Else
                         'do nothing
@@ -163,9 +163,9 @@ Namespace Utility
 
                     If blnEdited Then
                         With objGroupAbbr
-                            ' A group that still has members is marked NoEdit. A group left with
-                            ' no members is reset to defaults and marked deleted: an Added group
-                            ' becomes AddDeleted, and any other becomes Deleted.
+                            ' A group that still has members is marked Modified. A group left with
+                            ' no members is reset to defaults and marked deleted: an Appended group
+                            ' becomes NotRegistered, and any other becomes Deleted.
                             If .AbbrNoList.Count > 0 Then
                                 .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                             Else
@@ -353,8 +353,8 @@ Namespace Utility
         Public Shared Sub DeleteGroupAbbr(ByVal objGroupAbbr As DataObjectV401.Device.Address.CGroupAbbr, ByVal objProgramKeyCollection As DataObjectV401.Device.Address.CProgramKeyCollection)
 
             With objGroupAbbr
-                ' NoEdit and Edited become Deleted, while Added, AddEdited and ErrorEdited become
-                ' AddDeleted. Any other flag is left as it is, but the data is still reset and
+                ' Modified and Registered become Deleted, while Appended, OnError and OnErrorDuplicate become
+                ' NotRegistered. Any other flag is left as it is, but the data is still reset and
                 ' unlinked from program keys.
                 Select Case .EditFlag
                     Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified,

@@ -200,8 +200,8 @@ Namespace Utility
                     ' EditFlag.
                     If .Item(m_intListIndex).IsEntry = True Then
                         If Validator(.Item(m_intListIndex), m_intListIndex, objAuthenticationServerInfoList, m_strErrorResource) = False Then
-                            ' Every failure ends as Error_Validate here, including a duplicate
-                            ' that Validator had just marked Error_Duplicate.
+                            ' Every failure ends as OnError here, including a duplicate
+                            ' that Validator had just marked OnErrorDuplicate.
                             .Item(m_intListIndex).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
                         End If
                     End If

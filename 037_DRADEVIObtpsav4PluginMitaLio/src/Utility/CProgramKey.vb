@@ -185,8 +185,8 @@ Public Class CProgramKey
             With objProgramKey
                 '空白データはカウントしない
                 Select Case .EditFlag
-                    ' Only empty, modify and register count as entries. Error, delete, delmod,
-                    ' paste and any other flag fall into the empty count.
+                    ' Only Modified, Appended and Registered count as entries. OnError, Deleted, NotRegistered,
+                    ' OnErrorDuplicate and any other flag fall into the empty count.
                     Case EEditFlag.Modified, EEditFlag.Appended, EEditFlag.Registered
                         intEntryCount += 1
                 End Select
@@ -283,8 +283,8 @@ Public Class CProgramKey
                             ' follows the state the entry had before the reset.
                             Dim Flag As EEditFlag = .EditFlag
                             .SetDefault(False)
-                            ' A modified entry becomes delmod; every other flag, including
-                            ' register, error and paste, becomes delete. Only abbr-mode keys that
+                            ' An Appended entry becomes NotRegistered; every other flag, including
+                            ' Registered, OnError and OnErrorDuplicate, becomes Deleted. Only abbr-mode keys that
                             ' point straight at this number are reset. Group-abbr keys whose group
                             ' contains the number are left alone.
                             Select Case Flag
@@ -367,8 +367,8 @@ Public Class CProgramKey
                         ' whose GroupAbbrNo cannot convert throws InvalidCastException, because
                         ' this method has no Try.
                         If CInt(.SendConfiguration.AddressInfo.GroupAbbrNo) = CInt(strGroupAbbrNo) Then
-                            ' The flag is captured before SetDefault(False), so a modify entry
-                            ' becomes delmod and every other flag becomes delete.
+                            ' The flag is captured before SetDefault(False), so an Appended entry
+                            ' becomes NotRegistered and every other flag becomes Deleted.
                             Dim Flag As EEditFlag = .EditFlag
                             .SetDefault(False)
                             Select Case Flag
@@ -2213,8 +2213,8 @@ Public Class CProgramKey
     ''' </summary>
     Public Shared Sub DeleteProgramKey(ByVal objProgramKey As DataProgramKey)
         With objProgramKey
-            ' Empty and register become delete; modify, paste and error become delmod. A key
-            ' already flagged delete or delmod keeps its flag but is still reset below.
+            ' Modified and Registered become Deleted; Appended, OnErrorDuplicate and OnError become NotRegistered. A key
+            ' already flagged Deleted or NotRegistered keeps its flag but is still reset below.
             Select Case .EditFlag
                 Case EEditFlag.Modified, EEditFlag.Registered
                     .EditFlag = EEditFlag.Deleted

@@ -73,7 +73,7 @@ Namespace Utility
             Dim idx As Integer
             For idx = 0 To objPageNameList.Count - 1
                 ' Entries with IsEntry False are skipped. Items that pass keep their existing
-                ' EditFlag, so this loop never clears an earlier E_ERROR. An empty list does
+                ' EditFlag, so this loop never clears an earlier OnError. An empty list does
                 ' nothing.
                 If objPageNameList.Item(idx).IsEntry = True Then
                     If Validator(objPageNameList.Item(idx), strErrorResource) = False Then

@@ -59,7 +59,7 @@ Namespace Utility
             ''Check[Duplicate]
             '***********
             If IsDuplicate(objTrackInfo, intListIndex, objTrackCollection, objAuthSetting.TrackMode.TrackType) Then
-                ' Duplicates get ERR_DUPLICATE, not ERROR_STATUS, so they stay distinguishable
+                ' Duplicates get OnErrorDuplicate, not OnError, so they stay distinguishable
                 ' from limit and password failures.
                 objTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 ' In password track mode the password is the key compared for duplicates. In every
@@ -128,8 +128,8 @@ Namespace Utility
                             If intIndex > objOriginalTrackCollection.Count - 1 Then
                                 .Item(intNo).EditFlag = Common.CEnumDefine.EEditFlag.Appended
                             ' Only rows that passed Validator reach this point. A row equal to the
-                            ' original at the same position is UN_TOUCH, and any other row is
-                            ' EDIT_END. Rows that failed keep the error flag Validator set.
+                            ' original at the same position is Registered, and any other row is
+                            ' Modified. Rows that failed keep the error flag Validator set.
                             ElseIf .Item(intNo).Equals(objOriginalTrackCollection(intIndex)) Then
                                 .Item(intNo).EditFlag = Common.CEnumDefine.EEditFlag.Registered
                             Else

@@ -277,7 +277,7 @@ Namespace Utility
                                             , ByVal objTrackCollection As CTrackInfoCollection _
                                             , ByVal blnDoTrackSetting As Boolean _
                                             , ByVal objDeviceInfo As CAuthDeviceSetting)
-            ' Only entries flagged ENew are zeroed and validated. The Boolean result and error key
+            ' Only entries flagged Appended are zeroed and validated. The Boolean result and error key
             ' of each call are dropped, so the outcome is whatever Validator leaves on the entry.
             Dim strErrorResource As String = ""
             Dim IndexCount As Integer = 0
@@ -394,8 +394,8 @@ Namespace Utility
                             If IndexCount > objOriginalUserCollection.Count - 1 Then
                                 .Item(IndexCount).EditFlag = Common.CEnumDefine.EEditFlag.Appended
 
-                            ' An entry equal to the original at the same index gets ENone, and any
-                            ' other passing entry gets EEdited. This relies on both lists keeping
+                            ' An entry equal to the original at the same index gets Registered, and any
+                            ' other passing entry gets Modified. This relies on both lists keeping
                             ' the same order.
                             ElseIf .Item(IndexCount).Equals(objOriginalUserCollection.Item(IndexCount)) Then
                                 'オブジェクトの中身まで同一だった場合
@@ -531,7 +531,7 @@ Namespace Utility
         ''' <summary>
         ''' Prepares each source entry and adds it to objToData, returning the number added, which
         ''' always equals objFromData.Count. The source entries themselves are changed: each becomes
-        ''' ENew and has its refer groups, track, biometric and missing card fields reset.
+        ''' Appended and has its refer groups, track, biometric and missing card fields reset.
         ''' </summary>
         Public Shared Function AuthUser(ByVal objFromData As CUserInfoCollection _
                                         , ByVal objToData As CUserInfoCollection _

@@ -584,7 +584,7 @@ ContinueForEach:   '---> 2008.06.06 データを部分的にチェックしな�
                              intObjectIndex, _
                              m_DeviceInfo.DeviceData.Authentication.TrackCollection, objTemp) = False Then
 
-                ' An entry that fails validation is flagged Error_Item and keeps that flag. The
+                ' An entry that fails validation is flagged OnError and keeps that flag. The
                 ' Append/Edit flag is not worked out for it.
                 objList.EditFlag = EEditFlag.OnError
                 Continue For
@@ -593,7 +593,7 @@ ContinueForEach:   '---> 2008.06.06 データを部分的にチェックしな�
 
             ' An index past the end of the original collection means the entry was added in this
             ' session, so it stays AppendED. For example, with 10 original entries, index 10 is an
-            ' add. Otherwise the flag is Edit when the entry matches its original and EditED when
+            ' add. Otherwise the flag is Edit when the entry matches its original and Modified when
             ' it differs.
             If intObjectIndex + 1 > GetOriginalCollection.Count Then
                 objList.EditFlag = EEditFlag.Appended
@@ -1615,7 +1615,7 @@ ContinueForEach:   '---> 2008.06.06 データを部分的にチェックしな�
                 Else
                     '再利用 or 編集ステータス "Delete"のデータ貼り付け時
                     intSetIndex = intLastDataIndex
-                    ' Pasting over an existing slot keeps that slot's TrackID and marks it EditED,
+                    ' Pasting over an existing slot keeps that slot's TrackID and marks it Modified,
                     ' so the paste counts as an edit of the slot rather than an add.
                     strID = .Item(intSetIndex).TrackSetting.TrackID
                     newEditFlag = EEditFlag.Modified
@@ -1630,7 +1630,7 @@ ContinueForEach:   '---> 2008.06.06 データを部分的にチェックしな�
                     .IsExecuteCounterClear = False
                 End With
 
-                ' A pasted item that fails validation stays in the collection, flagged Error_Item.
+                ' A pasted item that fails validation stays in the collection, flagged OnError.
                 If CTrack.Validator(m_DeviceInfo.DeviceData.Authentication.AuthSetting, _
                             m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Security, _
                             m_DeviceInfo.DeviceData.Authentication.TrackCollection.Item(intSetIndex), _

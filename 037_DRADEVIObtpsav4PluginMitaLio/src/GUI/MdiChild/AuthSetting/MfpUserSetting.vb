@@ -513,14 +513,14 @@ Namespace GUI.MdiChild.AuthSetting
                 End If
 
                 ' The user is checked against the whole collection at its own index. A failure
-                ' flags the user UpdatedWithError instead of rejecting the edit.
+                ' flags the user OnError instead of rejecting the edit.
                 If (Utility.CUser.Validator(objItem, m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Security, m_DeviceInfo.DeviceData.Authentication.AuthSetting, intListIndex, m_DeviceInfo.DeviceData.Authentication.UserCollection, m_DeviceInfo.DeviceData.Authentication.TrackCollection, Utility.CUser.IsVisibleTrackSetting(m_DeviceInfo), strMessage, m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting) = False) Then
                     objItem.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
 
                 Else
 
                     ' Indices past the end of the baseline are users added in this session. For
-                    ' example, with 10 baseline users, index 10 is Inserted. A user equal to its
+                    ' example, with 10 baseline users, index 10 is Appended. A user equal to its
                     ' baseline returns to Original, so an edit that is undone clears the flag.
                     If (intListIndex + 1) > GetOriginalCollection().Count Then
                         objItem.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -650,7 +650,7 @@ Namespace GUI.MdiChild.AuthSetting
 
                 If .ShowDialog() = DialogResult.OK Then
 
-                    ' The same flag rule as in SetList: beyond the baseline count it is Inserted,
+                    ' The same flag rule as in SetList: beyond the baseline count it is Appended,
                     ' equal to the baseline it is Original, otherwise Updated.
                     If (intObjectIndex + 1) > GetOriginalCollection().Count Then
                         .EditUserInfo.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -943,7 +943,7 @@ Namespace GUI.MdiChild.AuthSetting
             Dim li As ListViewItem
 
             For Each li In lstUser.SelectedItems
-                ' True if any selected user is flagged UpdatedWithError or AddedWithError.
+                ' True if any selected user is flagged OnError or OnErrorDuplicate.
                 Select Case Me.GetObject(GetObjectIndex(li)).EditFlag
                     Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError, _
                         DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
@@ -1617,7 +1617,7 @@ Namespace GUI.MdiChild.AuthSetting
                         objItem.UserAuthData.DeviceAuthMethod = Me.m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod
                         objItem.UserAuthData.CardType = Me.m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.CardAuthSetting.CardType
                         ' Only a user with a baseline is flagged Updated. An inserted user keeps
-                        ' its Inserted flag.
+                        ' its Appended flag.
                         If objSrc IsNot Nothing AndAlso Not Me.GetOriginalInfo(Me.GetObjectIndex(li)).Equals(objItem) Then
                             objItem.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                         End If
