@@ -1,0 +1,56 @@
+Option Strict On
+Option Explicit On
+Option Infer Off
+Namespace SdkLibV41.ComSequence
+''' <summary>
+''' Shared SDK constants. VERSION identifies the SDK level, and SetApiNames lists the setter and
+''' registration call names.
+''' </summary>
+Public Class CSdkConst
+
+    Public Const VERSION As String = "SDKV40"
+
+    ''' <summary>
+    ''' The bound 29 gives exactly 30 elements. VB requires the initializer count to match the
+    ''' bound, so adding a name means raising it.
+    ''' </summary>
+    Public Shared SetApiNames() As String = New String(29) {
+        "Set_AdminPermanent_Setting",
+        "Set_System_Setting",
+        "Set_DateTime_Setting",
+        "Set_Scan_Setting",
+        "Set_Fax_Setting",
+        "Set_Power_Setting",
+        "Set_WeeklyTimer_Setting",
+        "Set_WorkingDay_Setting",
+        "Set_Network_Setting",
+        "Set_AuthPermanent_Setting",
+        "Set_UserAuth_Setting",
+        "Set_User_Counter_KM",
+        "Set_Track_Setting",
+        "Set_Track_Counter_KM",
+        "Set_Alert_Setting",
+        "Set_Device_General",
+        "Set_NetworkPermanent_Setting",
+        "Set_OperationLevel_Setting",
+        "Set_Tsi_Setting",
+        "Set_ReferLicence_Setting",
+        "Set_AuthDevice_Setting",
+        "Set_UserAuthData",
+        "Set_SMime",
+        "Set_Ifax_Setting",
+        "Set_NetworkFax_Setting",
+        "Create_UserBox",
+        "Change_Box_Owner",
+        "Regist_Abbr",
+        "Regist_GroupAbbr",
+        "Regist_ProgramKey"
+    }
+
+    ''' <summary>
+    ''' A bound of 0 means exactly one element.
+    ''' </summary>
+    Public Shared TargetOAPVersions() As String = New String(0) {"3.2"}
+
+End Class
+End Namespace

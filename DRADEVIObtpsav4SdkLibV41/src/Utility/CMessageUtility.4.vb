@@ -1,0 +1,758 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminInfo
+Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting
+Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminInfo.PartStatus
+Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Permanent.Parameter
+Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Permanent
+Namespace Utility
+    Partial Public Class CMessageUtility
+        ''' <summary>
+        ''' Fills StatusInfo in place from a device status reply. There is no Try, so any required
+        ''' element that is missing or empty throws out of the method and leaves StatusInfo partly
+        ''' filled. When the method completes it always returns True.
+        ''' </summary>
+        Public Shared Function SetDeviceStatus(ByVal xmlMessage As String, _
+                                        ByVal MessageNamespace As String, _
+                                        ByRef StatusInfo As DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminInfo.CDeviceStatusInfo _
+                                        ) As Boolean
+
+            '-----------------------------------------------------------
+            '----------- XmlDocument, XmlNamespaceManager
+            Dim xmlDoc As New Xml.XmlDocument
+            Dim xmlNameSpace As Xml.XmlNamespaceManager
+            Dim xmlElement As Xml.XmlNode
+            ' With no resolver, the parser does not fetch external DTDs or entities that the reply
+            ' refers to.
+            xmlDoc.XmlResolver = Nothing
+            ' LoadXml throws XmlException on malformed text. In every method here the load sits
+            ' outside any Try, so a bad reply always reaches the caller as an exception, never as
+            ' a False result.
+            xmlDoc.LoadXml(xmlMessage)
+            xmlNameSpace = New Xml.XmlNamespaceManager(xmlDoc.NameTable)
+            xmlNameSpace.AddNamespace("m", MessageNamespace)
+            '-----------------------------------------------------------
+
+            '-----------------------------------------------------------
+            '-- /GetDeviceStatus/Device/AdminInfo/PrinterStatus
+            xmlElement = xmlDoc.SelectSingleNode("//PrinterStatus")
+            ' SelectSingleNode with a // path returns the first match anywhere in the document. An
+            ' element that is present but empty has no text() child, so reading .Value on the
+            ' Nothing result throws just as a missing element does.
+            StatusInfo.PrinterStatus.State = xmlDoc.SelectSingleNode("//PrinterStatus/Status/text()", xmlNameSpace).Value
+            StatusInfo.PrinterStatus.Detail = xmlDoc.SelectSingleNode("//PrinterStatus/Detail/text()", xmlNameSpace).Value
+            '-----------------------------------------------------------
+
+            '-----------------------------------------------------------
+            '-- /GetDeviceStatus/Device/AdminInfo/ScannerStatus
+            xmlElement = xmlDoc.SelectSingleNode("//ScannerStatus")
+            StatusInfo.ScannerStatus.State = xmlDoc.SelectSingleNode("//ScannerStatus/Status/text()", xmlNameSpace).Value
+            StatusInfo.ScannerStatus.Detail = xmlDoc.SelectSingleNode("//ScannerStatus/Detail/text()", xmlNameSpace).Value
+            '-----------------------------------------------------------
+
+            '-----------------------------------------------------------
+            '-- /GetDeviceStatus/Device/AdminInfo/SystemStatus
+            xmlElement = xmlDoc.SelectSingleNode("//SystemStatus")
+            StatusInfo.SystemStatus.AdminMode = xmlDoc.SelectSingleNode("//SystemStatus/AdminMode/text()", xmlNameSpace).Value
+            StatusInfo.SystemStatus.DeviceLock = xmlDoc.SelectSingleNode("//SystemStatus/DeviceLock/text()", xmlNameSpace).Value
+            StatusInfo.SystemStatus.Interrupt = xmlDoc.SelectSingleNode("//SystemStatus/Interrupt/text()", xmlNameSpace).Value
+            StatusInfo.SystemStatus.ProgramUpdate = xmlDoc.SelectSingleNode("//SystemStatus/ProgramUpdate/text()", xmlNameSpace).Value
+            StatusInfo.SystemStatus.ServiceMode = xmlDoc.SelectSingleNode("//SystemStatus/ServiceMode/text()", xmlNameSpace).Value
+            StatusInfo.SystemStatus.TwainLock = xmlDoc.SelectSingleNode("//SystemStatus/TwainLock/text()", xmlNameSpace).Value
+            '-----------------------------------------------------------
+
+            '-----------------------------------------------------------
+            '-- /GetDeviceStatus/Device/AdminInfo/PowerStatus
+            xmlElement = xmlDoc.SelectSingleNode("//PowerStatus")
+            StatusInfo.PowerStatus.SubPower = xmlDoc.SelectSingleNode("//PowerStatus/SubPower/text()", xmlNameSpace).Value
+            StatusInfo.PowerStatus.Sleep = xmlDoc.SelectSingleNode("//PowerStatus/Sleep/text()", xmlNameSpace).Value
+            StatusInfo.PowerStatus.LowPower = xmlDoc.SelectSingleNode("//PowerStatus/LowPower/text()", xmlNameSpace).Value
+            '-----------------------------------------------------------
+
+            '-----------------------------------------------------------
+            '-- /GetDeviceStatus/Device/AdminInfo/TemporaryRescue
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray1")
+            ' Each TemporaryRescue child is optional; when one is absent, no assignment is made
+            ' for it.
+            If xmlElement IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray1/text()", xmlNameSpace).Value
+            End If
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray2")
+            If xmlElement IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray2/text()", xmlNameSpace).Value
+            End If
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray3")
+            If xmlElement IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray3/text()", xmlNameSpace).Value
+            End If
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray4")
+            If xmlElement IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray4/text()", xmlNameSpace).Value
+            End If
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myLct")
+            If xmlElement IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myLct/text()", xmlNameSpace).Value
+            End If
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myIrEdh")
+            If xmlElement IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myIrEdh/text()", xmlNameSpace).Value
+            End If
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myManualTray")
+            If xmlElement IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myManualTray/text()", xmlNameSpace).Value
+            End If
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myYMCUnit")
+            If xmlElement IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myYMCUnit/text()", xmlNameSpace).Value
+            End If
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myAdf")
+            If xmlElement IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myAdf/text()", xmlNameSpace).Value
+            End If
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myHdd")
+            If xmlElement IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myHdd/text()", xmlNameSpace).Value
+            End If
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myPaperInputTray")
+            If xmlElement IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPaperInputTray/text()", xmlNameSpace).Value
+            End If
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myPunch")
+            If xmlElement IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPunch/text()", xmlNameSpace).Value
+            End If
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myPZFolder")
+            If xmlElement IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPZFolder/text()", xmlNameSpace).Value
+            End If
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myFolder")
+            If xmlElement IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myFolder/text()", xmlNameSpace).Value
+            End If
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myFax")
+            If xmlElement IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myFax/text()", xmlNameSpace).Value
+            End If
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myNetwork")
+            If xmlElement IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myNetwork/text()", xmlNameSpace).Value
+            End If
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myParallel")
+            If xmlElement IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myParallel/text()", xmlNameSpace).Value
+            End If
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myUsb")
+            If xmlElement IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myUsb/text()", xmlNameSpace).Value
+            End If
+            '-----------------------------------------------------------
+
+            Return True
+        End Function
+
+        ''' <summary>
+        ''' Returns False when the reply has no Alert element or when any child text below is
+        ''' missing or empty. In the second case, fields assigned before the failing one keep their
+        ''' new values.
+        ''' </summary>
+        Public Shared Function SetAlertSetting(ByVal xmlMessage As String, _
+                                       ByVal MessageNamespace As String, _
+                                       ByRef Alert As DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Permanent.CAlert _
+                                       ) As Boolean
+
+            '-----------------------------------------------------------
+            '----------- XmlDocument, XmlNamespaceManager
+            Dim xmlDoc As New Xml.XmlDocument
+            Dim xmlNameSpace As Xml.XmlNamespaceManager
+            Dim xmlElement As Xml.XmlNode
+            xmlDoc.XmlResolver = Nothing
+            xmlDoc.LoadXml(xmlMessage)
+            xmlNameSpace = New Xml.XmlNamespaceManager(xmlDoc.NameTable)
+            xmlNameSpace.AddNamespace("m", MessageNamespace)
+            '-----------------------------------------------------------
+            Try
+                xmlElement = xmlDoc.SelectSingleNode("//Alert")
+
+                ' This check comes first, so a reply without an Alert block returns False without
+                ' touching Alert.
+                If xmlElement Is Nothing Then
+                    Return False
+                End If
+
+                '-- /GetDeviceStatus/Device/AdminSetting/Permanent/Power/Alert
+                Alert.Enable = xmlDoc.SelectSingleNode("//Alert/Enable/text()", xmlNameSpace).Value
+                Alert.ReportAddress = xmlDoc.SelectSingleNode("//Alert/ReportAddress/text()", xmlNameSpace).Value
+                Alert.ReportTime = xmlDoc.SelectSingleNode("//Alert/ReportTime/text()", xmlNameSpace).Value
+                Alert.ReportItem.Jam = xmlDoc.SelectSingleNode("//Alert/ReportItem/Jam/text()", xmlNameSpace).Value
+                Alert.ReportItem.JobDone = xmlDoc.SelectSingleNode("//Alert/ReportItem/JobDone/text()", xmlNameSpace).Value
+                Alert.ReportItem.Maintenance = xmlDoc.SelectSingleNode("//Alert/ReportItem/Maintenance/text()", xmlNameSpace).Value
+                Alert.ReportItem.NoPaper = xmlDoc.SelectSingleNode("//Alert/ReportItem/NoPaper/text()", xmlNameSpace).Value
+                Alert.ReportItem.NoStaple = xmlDoc.SelectSingleNode("//Alert/ReportItem/NoStaple/text()", xmlNameSpace).Value
+                Alert.ReportItem.NoToner = xmlDoc.SelectSingleNode("//Alert/ReportItem/NoToner/text()", xmlNameSpace).Value
+                Alert.ReportItem.OutputFull = xmlDoc.SelectSingleNode("//Alert/ReportItem/OutputFull/text()", xmlNameSpace).Value
+                Alert.ReportItem.PunchDustFull = xmlDoc.SelectSingleNode("//Alert/ReportItem/PunchDustFull/text()", xmlNameSpace).Value
+                Alert.ReportItem.ServiceCall = xmlDoc.SelectSingleNode("//Alert/ReportItem/ServiceCall/text()", xmlNameSpace).Value
+                Alert.ReportItem.UnCompletedJob = xmlDoc.SelectSingleNode("//Alert/ReportItem/UnCompletedJob/text()", xmlNameSpace).Value
+                Return True
+            Catch ex As Exception
+                xmlElement = Nothing
+            End Try
+            Return False
+        End Function
+
+        ''' <summary>
+        ''' MaxValue and Support are both required. If Support is missing or empty, False is
+        ''' returned with MaxValue already assigned.
+        ''' </summary>
+        Public Shared Function SetCopyConfiguration(ByVal xmlMessage As String, _
+                                      ByVal MessageNamespace As String, _
+                                      ByRef CopyConfiguration As DRADEVIO.bt.psa.v4.DataObjectV41.Device.Address.CCopyConfiguration _
+                                       ) As Boolean
+
+            '-----------------------------------------------------------
+            '----------- XmlDocument, XmlNamespaceManager
+            Dim xmlDoc As New Xml.XmlDocument
+            Dim xmlNameSpace As Xml.XmlNamespaceManager
+            Dim xmlElement As Xml.XmlNode
+            xmlDoc.XmlResolver = Nothing
+            xmlDoc.LoadXml(xmlMessage)
+            xmlNameSpace = New Xml.XmlNamespaceManager(xmlDoc.NameTable)
+            xmlNameSpace.AddNamespace("m", MessageNamespace)
+            '-----------------------------------------------------------
+
+            xmlElement = xmlDoc.SelectSingleNode("//CopyProgramInfo")
+            Try
+                CopyConfiguration.MaxValue = xmlDoc.SelectSingleNode("//CopyProgramInfo/MaxValue/text()", xmlNameSpace).Value
+                CopyConfiguration.Support = xmlDoc.SelectSingleNode("//CopyProgramInfo/Support/text()", xmlNameSpace).Value
+                Return True
+            Catch ex As Exception
+                xmlElement = Nothing
+                Return False
+            End Try
+        End Function
+
+        ''' <summary>
+        ''' Unlike the other readers, this one deserializes a whole element instead of copying
+        ''' fields. Failures surface as exceptions; False is returned only when Deserialize yields
+        ''' Nothing.
+        ''' </summary>
+        Public Shared Function SetPowerSetting(ByVal xmlMessage As String, _
+                                       ByVal MessageNamespace As String, _
+                                       ByRef Power As DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Permanent.CPower _
+                                       ) As Boolean
+            '-----------------------------------------------------------
+            '----------- XmlDocument, XmlNamespaceManager
+            Dim xmlDoc As New Xml.XmlDocument
+            Dim xmlNameSpace As Xml.XmlNamespaceManager
+            Dim xmlElement As Xml.XmlNode
+            xmlDoc.XmlResolver = Nothing
+            xmlDoc.LoadXml(xmlMessage)
+            xmlNameSpace = New Xml.XmlNamespaceManager(xmlDoc.NameTable)
+            xmlNameSpace.AddNamespace("m", MessageNamespace)
+            '-----------------------------------------------------------
+
+            '-----------------------------------------------------------
+            '-- /GetDeviceStatus/Device/AdminSetting/Permanent/Power
+            xmlElement = xmlDoc.SelectSingleNode("//Power")
+            Dim _STG As New System.Xml.Serialization.XmlSerializer(GetType(CPower))
+            Dim _tmpPower As Object
+            ' If the reply has no Power element, xmlElement is Nothing and OuterXml throws to the
+            ' caller. Otherwise the first Power element in document order is handed to the
+            ' serializer. Its name and shape must match what XmlSerializer expects for CPower, or
+            ' Deserialize throws InvalidOperationException.
+            _tmpPower = _STG.Deserialize(New System.IO.StringReader(xmlElement.OuterXml))
+            If _tmpPower IsNot Nothing Then
+                ' Power is ByRef, so the caller's variable now refers to the deserialized object;
+                ' the instance passed in is not filled.
+                Power = CType(_tmpPower, CPower)
+                Return True
+            End If
+
+            Return False
+
+        End Function
+
+        ''' <summary>
+        ''' Fills WeeklyTimer in place. Scalar fields are required, Password is optional, and the
+        ''' setting list is rebuilt from every WeeklyTimerSetting element. Zero settings give an
+        ''' empty list and True.
+        ''' </summary>
+        Public Shared Function SetWeeklyTimer(ByVal xmlMessage As String, _
+                                              ByVal MessageNamespace As String, _
+                                               ByRef WeeklyTimer As DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Permanent.CWeeklyTimer _
+                                              ) As Boolean
+            '-----------------------------------------------------------
+            '----------- XmlDocument, XmlNamespaceManager
+            Dim xmlDoc As New Xml.XmlDocument
+            Dim xmlNameSpace As Xml.XmlNamespaceManager
+            Dim xmlElement As Xml.XmlNode
+            xmlDoc.XmlResolver = Nothing
+            xmlDoc.LoadXml(xmlMessage)
+            xmlNameSpace = New Xml.XmlNamespaceManager(xmlDoc.NameTable)
+            xmlNameSpace.AddNamespace("m", MessageNamespace)
+            '-----------------------------------------------------------
+
+            '-----------------------------------------------------------
+            '-- /GetDeviceStatus/Device/AdminSetting/Permanent/WeeklyTimer
+            WeeklyTimer.Enable = xmlDoc.SelectSingleNode("//WeeklyTimer/Enable/text()", xmlNameSpace).Value
+            WeeklyTimer.LunchTime.Enable = xmlDoc.SelectSingleNode("//WeeklyTimer/LunchTime/Enable/text()", xmlNameSpace).Value
+            WeeklyTimer.LunchTime.OffTime.Hour = xmlDoc.SelectSingleNode("//WeeklyTimer/LunchTime/OffTime/Hour/text()", xmlNameSpace).Value
+            WeeklyTimer.LunchTime.OffTime.Minute = xmlDoc.SelectSingleNode("//WeeklyTimer/LunchTime/OffTime/Minute/text()", xmlNameSpace).Value
+            WeeklyTimer.LunchTime.OnTime.Hour = xmlDoc.SelectSingleNode("//WeeklyTimer/LunchTime/OnTime/Hour/text()", xmlNameSpace).Value
+            WeeklyTimer.LunchTime.OnTime.Minute = xmlDoc.SelectSingleNode("//WeeklyTimer/LunchTime/OnTime/Minute/text()", xmlNameSpace).Value
+            WeeklyTimer.OverTime.Enable = xmlDoc.SelectSingleNode("//WeeklyTimer/OverTime/Enable/text()", xmlNameSpace).Value
+            ' Password is optional, and when it is absent the caller's previous value is kept.
+            ' InnerText joins all text beneath the element, and an empty element gives an empty
+            ' string.
+            xmlElement = xmlDoc.SelectSingleNode("//WeeklyTimer/OverTime/Password")
+            If xmlElement IsNot Nothing Then
+                WeeklyTimer.OverTime.Password = xmlElement.InnerText
+            End If
+
+            Try
+                Dim weeklyTimerSettingList As Xml.XmlNodeList = xmlDoc.SelectNodes("//WeeklyTimer/WeeklyTimerSettingList/WeeklyTimerSetting")
+
+                ' The list is replaced before parsing, so earlier entries are dropped even when
+                ' parsing fails later. After a failure it holds only the settings read before the
+                ' error.
+                WeeklyTimer.WeeklyTimerSettingList = Nothing
+                WeeklyTimer.WeeklyTimerSettingList = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection()
+
+                Dim i As Integer = 0
+                Dim xn As Xml.XmlNode
+                Dim wt As DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
+
+                For Each xn In weeklyTimerSettingList
+                    xmlElement = xn
+                    wt = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting()
+                    ' Because the path starts with //, SelectNodes searches the whole document,
+                    ' not just the subtree under xn. Item(i) therefore picks the i-th Enable in
+                    ' document order, so i must advance exactly once per loop pass. Example: with
+                    ' three settings, the second pass reads the second Enable, Week, Hour and
+                    ' Minute texts in the document. If one setting lacks a child, that child's
+                    ' values shift for every later setting. If a list comes up short, Item returns
+                    ' Nothing, the Value access throws, and the method returns False.
+                    wt.Enable = xn.SelectNodes("//WeeklyTimerSetting/Enable/text()").Item(i).Value
+                    wt.Week = xn.SelectNodes("//WeeklyTimerSetting/Week/text()").Item(i).Value
+                    wt.OnTime.Hour = xn.SelectNodes("//WeeklyTimerSetting/OnTime/Hour/text()").Item(i).Value
+                    wt.OnTime.Minute = xn.SelectNodes("//WeeklyTimerSetting/OnTime/Minute/text()").Item(i).Value
+                    wt.OffTime.Hour = xn.SelectNodes("//WeeklyTimerSetting/OffTime/Hour/text()").Item(i).Value
+                    wt.OffTime.Minute = xn.SelectNodes("//WeeklyTimerSetting/OffTime/Minute/text()").Item(i).Value
+                    WeeklyTimer.WeeklyTimerSettingList.Add(wt.Copy())
+                    i = i + 1
+                Next
+                Return True
+            Catch ex As Exception
+                xmlElement = Nothing
+                Return False
+            End Try
+            '-----------------------------------------------------------
+        End Function
+
+        ''' <summary>
+        ''' Reads one month's working days; every CWorkingDay created here carries the same Year and
+        ''' Month.
+        ''' </summary>
+        Public Shared Function SetWorkingDaySetting(ByVal xmlMessage As String, _
+                                      ByVal MessageNamespace As String, _
+                                      ByRef WorkingDaySetting As DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Permanent.CWorkingDaySetting _
+                                      ) As Boolean
+
+            '-----------------------------------------------------------
+            '----------- XmlDocument, XmlNamespaceManager
+            Dim xmlDoc As New Xml.XmlDocument
+            Dim xmlNameSpace As Xml.XmlNamespaceManager
+            Dim xmlElement As Xml.XmlNode
+            Dim WorkingDay As DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Permanent.Parameter.CWorkingDay
+            Dim xList As Xml.XmlNodeList
+            Dim xn As Xml.XmlNode
+            Dim year As String = ""
+            Dim month As String = ""
+            xmlDoc.XmlResolver = Nothing
+            xmlDoc.LoadXml(xmlMessage)
+            xmlNameSpace = New Xml.XmlNamespaceManager(xmlDoc.NameTable)
+            xmlNameSpace.AddNamespace("m", MessageNamespace)
+            '-----------------------------------------------------------
+
+            '-- /GetDeviceStatus/Device/AdminSetting/Permanent/WorkingDaySetting/Year
+            xmlElement = xmlDoc.SelectSingleNode("//Year")
+            ' Year and Month are read once, from the first matching element anywhere in the
+            ' document, and stamped on every WorkingDay below. A missing or empty Year or Month
+            ' throws before the Try and reaches the caller.
+            year = xmlDoc.SelectSingleNode("//Year/text()").Value
+
+            '-- /GetDeviceStatus/Device/AdminSetting/Permanent/WorkingDaySetting/Month
+            xmlElement = xmlDoc.SelectSingleNode("//Month")
+            month = xmlDoc.SelectSingleNode("//Month/text()").Value
+
+            '-- /GetDeviceStatus/Device/AdminSetting/Permanent/WorkingDaySetting/WorkingDaySettingList/WorkingDay
+            Try
+
+                Dim i As Integer = 0
+                xList = xmlDoc.SelectNodes("//WorkingDaySettingList/WorkingDay")
+                For Each xn In xList
+                    WorkingDay = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Permanent.Parameter.CWorkingDay
+                    WorkingDay.Year = year
+                    WorkingDay.Month = month
+                    ' This uses the same whole-document lookup: the i-th Enable and Day text nodes
+                    ' in the document pair with the i-th WorkingDay, so every WorkingDay must
+                    ' carry both children with text.
+                    WorkingDay.Enable = xn.SelectNodes("//WorkingDay/Enable/text()").Item(i).Value
+                    WorkingDay.Day = xn.SelectNodes("//WorkingDay/Day/text()").Item(i).Value
+                    ' WorkingDaySettingList is never cleared here, so days are appended to
+                    ' whatever the caller's object already holds. Pass a fresh list to read one
+                    ' month on its own.
+                    WorkingDaySetting.WorkingDaySettingList.Add(WorkingDay.Copy())
+                    i = i + 1
+                Next
+                Return True
+            Catch ex As Exception
+                xmlElement = Nothing
+                Return False
+            End Try
+            '-----------------------------------------------------------
+
+        End Function
+
+
+#Region "GetDevicePartsStatus"
+        ''' <summary>
+        ''' Replaces the caller's FeedTrayStatusList with a new list rather than clearing it. When
+        ''' no node matches, the list stays empty and the method still returns True.
+        ''' </summary>
+        Public Shared Function SetDevicePartsStatus_FeedTray(ByVal xmlMessage As String, _
+                                             ByVal MessageNamespace As String, _
+                                             ByRef FeedTrayStatusList As DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminInfo.PartStatus.CFeedTrayStatusList _
+                                             ) As Boolean
+
+            '-----------------------------------------------------------
+            '----------- XmlDocument, XmlNamespaceManager
+            Dim xmlDoc As New Xml.XmlDocument
+            Dim xmlNameSpace As Xml.XmlNamespaceManager
+            Dim xmlElement As Xml.XmlNode
+            Dim FeedTrayStatus As DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminInfo.PartStatus.CFeedTrayStatus
+            Dim xList As Xml.XmlNodeList
+            Dim xn As Xml.XmlNode
+            xmlDoc.XmlResolver = Nothing
+            xmlDoc.LoadXml(xmlMessage)
+            xmlNameSpace = New Xml.XmlNamespaceManager(xmlDoc.NameTable)
+            xmlNameSpace.AddNamespace("m", MessageNamespace)
+            '-----------------------------------------------------------
+
+            '-- /GetDeviceStatus/Device/AdminInfo/PartsStatus/PartStatus/FeedTray/FeedTrayStatusList/FeedTrayStatus
+            Try
+                Dim i As Integer = 0
+                xList = xmlDoc.SelectNodes("//OutputTrayStatusList/FeedTrayStatus")
+                ' Because the ByRef list is replaced before the loop, a failure partway through
+                ' leaves the caller with the entries read so far and a False result.
+                FeedTrayStatusList = Nothing
+                FeedTrayStatusList = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminInfo.PartStatus.CFeedTrayStatusList
+                For Each xn In xList
+                    FeedTrayStatus = New CFeedTrayStatus
+                    ' The // path is resolved against the whole document, not against xn. Item(i)
+                    ' returns the i-th match, or Nothing when the document has fewer matches than
+                    ' loop passes, and isNullStr receives that Nothing.
+                    FeedTrayStatus.Name = isNullStr(xn.SelectNodes("//FeedTrayStatus/Name/text()", xmlNameSpace).Item(i))
+
+                    FeedTrayStatus.PaperStatus = isNullStr(xn.SelectNodes("//FeedTrayStatus/PaperStatus/text()", xmlNameSpace).Item(i))
+
+                    FeedTrayStatus.PaperType = isNullStr(xn.SelectNodes("//FeedTrayStatus/PaperType/text()", xmlNameSpace).Item(i))
+
+                    FeedTrayStatus.Remain = isNullStr(xn.SelectNodes("//FeedTrayStatus/Remain/text()", xmlNameSpace).Item(i))
+
+                    FeedTrayStatus.TemporaryRescue = isNullStr(xn.SelectNodes("//FeedTrayStatus/TemporaryRescue/text()", xmlNameSpace).Item(i))
+
+                    FeedTrayStatus.Type = isNullStr(xn.SelectNodes("//FeedTrayStatus/Type/text()", xmlNameSpace).Item(i))
+
+                    FeedTrayStatus.PaperSize.SizeCode = isNullStr(xn.SelectNodes("//FeedTrayStatus/PaperSize/SizeCode/text()", xmlNameSpace).Item(i))
+
+                    FeedTrayStatus.PaperSize.FeedDirection = isNullStr(xn.SelectNodes("//FeedTrayStatus/PaperSize/FeedDirection/text()", xmlNameSpace).Item(i))
+
+                    FeedTrayStatusList.Add(FeedTrayStatus.Copy())
+                    i = i + 1
+                Next
+                Return True
+            Catch ex As Exception
+                xmlElement = Nothing
+                Return False
+            End Try
+
+            '-----------------------------------------------------------
+        End Function
+
+        ''' <summary>
+        ''' This follows the feed-tray pattern: a new list replaces the caller's and gets one
+        ''' COutputTray per matched node. Zero matches give an empty list and True.
+        ''' </summary>
+        Public Shared Function SetDevicePartsStatus_OutputTray(ByVal xmlMessage As String, _
+                                              ByVal MessageNamespace As String, _
+                                              ByRef OutputTrayStatusList As DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminInfo.PartStatus.COutputTrayStatusList _
+                                              ) As Boolean
+
+            '-----------------------------------------------------------
+            '----------- XmlDocument, XmlNamespaceManager
+            Dim xmlDoc As New Xml.XmlDocument
+            Dim xmlNameSpace As Xml.XmlNamespaceManager
+            Dim xmlElement As Xml.XmlNode
+            Dim OutputTray As DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminInfo.PartStatus.COutputTray
+            Dim xList As Xml.XmlNodeList
+            Dim xn As Xml.XmlNode
+            Dim year As String = ""
+            Dim month As String = ""
+            xmlDoc.XmlResolver = Nothing
+            xmlDoc.LoadXml(xmlMessage)
+            xmlNameSpace = New Xml.XmlNamespaceManager(xmlDoc.NameTable)
+            xmlNameSpace.AddNamespace("m", MessageNamespace)
+            '-----------------------------------------------------------
+
+            '-- /GetDeviceStatus/Device/AdminInfo/PartsStatus/PartStatus/Toner/TonerStatusList/OutputTrayStatus
+            Try
+                Dim i As Integer = 0
+                xList = xmlDoc.SelectNodes("//Toner/TonerStatusList/OutputTrayStatus")
+                OutputTrayStatusList = Nothing
+                OutputTrayStatusList = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminInfo.PartStatus.COutputTrayStatusList
+                For Each xn In xList
+                    OutputTray = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminInfo.PartStatus.COutputTray
+                    ' As in the feed-tray reader, the i-th Status and Type in the whole document
+                    ' are paired with the i-th matched node, or Nothing is passed on when there
+                    ' are fewer.
+                    OutputTray.Status = isNullStr(xn.SelectNodes("//OutputTrayStatus/Status/text()", xmlNameSpace).Item(i))
+                    OutputTray.Type = isNullStr(xn.SelectNodes("//OutputTrayStatus/Type/text()", xmlNameSpace).Item(i))
+                    OutputTrayStatusList.Add(OutputTray.Copy())
+                    i = i + 1
+                Next
+                Return True
+            Catch ex As Exception
+                xmlElement = Nothing
+                Return False
+            End Try
+            '-----------------------------------------------------------
+
+        End Function
+
+        ''' <summary>
+        ''' Returns a new TonerStatusList holding one entry per matched TonerStatus element. Zero
+        ''' matches give an empty list and True.
+        ''' </summary>
+        Public Shared Function SetDevicePartsStatus_Toner(ByVal xmlMessage As String, _
+                                              ByVal MessageNamespace As String, _
+                                              ByRef TonerStatusList As DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminInfo.PartStatus.CTonerStatusList _
+                                              ) As Boolean
+
+            '-----------------------------------------------------------
+            '----------- XmlDocument, XmlNamespaceManager
+            Dim xmlDoc As New Xml.XmlDocument
+            Dim xmlNameSpace As Xml.XmlNamespaceManager
+            Dim xmlElement As Xml.XmlNode
+            Dim TonerStatus As DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminInfo.PartStatus.CTonerStatus
+            Dim xList As Xml.XmlNodeList
+            Dim xn As Xml.XmlNode
+
+            xmlDoc.XmlResolver = Nothing
+            xmlDoc.LoadXml(xmlMessage)
+            xmlNameSpace = New Xml.XmlNamespaceManager(xmlDoc.NameTable)
+            xmlNameSpace.AddNamespace("m", MessageNamespace)
+            TonerStatusList = Nothing
+            '-----------------------------------------------------------
+
+            '-- /GetDeviceStatus/Device/AdminInfo/PartsStatus/PartStatus/Toner/TonerStatusList/TonerStatus
+            Try
+                Dim i As Integer = 0
+                xList = xmlDoc.SelectNodes("//Toner/TonerStatusList/TonerStatus")
+                TonerStatusList = Nothing
+                TonerStatusList = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminInfo.PartStatus.CTonerStatusList
+                For Each xn In xList
+                    TonerStatus = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminInfo.PartStatus.CTonerStatus
+
+                    ' Each field takes the i-th match of its path across the whole document. A
+                    ' toner entry that omits a child shifts that field for every later entry.
+                    TonerStatus.Color = isNullStr(xn.SelectNodes("//TonerStatus/Color/text()", xmlNameSpace).Item(i))
+
+                    TonerStatus.Exist = isNullStr(xn.SelectNodes("//TonerStatus/Exist/text()", xmlNameSpace).Item(i))
+
+                    TonerStatus.LevelPer = isNullStr(xn.SelectNodes("//TonerStatus/LevelPer/text()", xmlNameSpace).Item(i))
+
+                    TonerStatus.Status = isNullStr(xn.SelectNodes("//TonerStatus/Status/text()", xmlNameSpace).Item(i))
+
+                    TonerStatus.TemporaryRescue = isNullStr(xn.SelectNodes("//TonerStatus/TemporaryRescue/text()", xmlNameSpace).Item(i))
+
+                    TonerStatusList.Add(TonerStatus.Copy())
+                    i = i + 1
+                Next
+                Return True
+            Catch ex As Exception
+                xmlElement = Nothing
+                Return False
+            End Try
+            '-----------------------------------------------------------
+
+        End Function
+
+        ''' <summary>
+        ''' Type is required, and a missing or empty Type returns False. Open, PaperExist and
+        ''' TemporaryRescue are optional and keep their previous values when absent.
+        ''' </summary>
+        Public Shared Function SetDevicePartsStatus_Adf(ByVal xmlMessage As String, _
+                                      ByVal MessageNamespace As String, _
+                                      ByRef AdfStatus As DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminInfo.PartStatus.CAdfStatus _
+                                      ) As Boolean
+
+            '-----------------------------------------------------------
+            '----------- XmlDocument, XmlNamespaceManager
+            Dim xmlDoc As New Xml.XmlDocument
+            Dim xmlNameSpace As Xml.XmlNamespaceManager
+            Dim xmlElement As Xml.XmlNode
+            xmlDoc.XmlResolver = Nothing
+            xmlDoc.LoadXml(xmlMessage)
+            xmlNameSpace = New Xml.XmlNamespaceManager(xmlDoc.NameTable)
+            xmlNameSpace.AddNamespace("m", MessageNamespace)
+            '-----------------------------------------------------------
+
+            '-- /GetDeviceStatus/Device/AdminInfo/PartsStatus/PartStatus/Adf/Type
+            Try
+                AdfStatus.Type = xmlDoc.SelectSingleNode("//Adf/Type/text()", xmlNameSpace).Value
+                xmlElement = xmlDoc.SelectSingleNode("//Adf/Open")
+                If xmlElement IsNot Nothing Then
+                    AdfStatus.Open = xmlElement.InnerText
+                End If
+                xmlElement = xmlDoc.SelectSingleNode("//Adf/PaperExist")
+                If xmlElement IsNot Nothing Then
+                    AdfStatus.PaperExist = xmlElement.InnerText
+                End If
+                xmlElement = xmlDoc.SelectSingleNode("//Adf/TemporaryRescue")
+                If xmlElement IsNot Nothing Then
+                    AdfStatus.TemporaryRescue = xmlElement.InnerText
+                End If
+
+                Return True
+            Catch ex As Exception
+                xmlElement = Nothing
+                Return False
+            End Try
+
+            '-----------------------------------------------------------
+
+        End Function
+
+        ''' <summary>
+        ''' Open and PaperExist are required; a missing or empty one returns False, possibly after
+        ''' Open has already been set.
+        ''' </summary>
+        Public Shared Function SetDevicePartsStatus_Platen(ByVal xmlMessage As String, _
+                                       ByVal MessageNamespace As String, _
+                                       ByRef Platen As DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminInfo.PartStatus.CPlaten _
+                                       ) As Boolean
+
+            '-----------------------------------------------------------
+            '----------- XmlDocument, XmlNamespaceManager
+            Dim xmlDoc As New Xml.XmlDocument
+            Dim xmlNameSpace As Xml.XmlNamespaceManager
+            Dim xmlElement As Xml.XmlNode
+            xmlDoc.XmlResolver = Nothing
+            xmlDoc.LoadXml(xmlMessage)
+            xmlNameSpace = New Xml.XmlNamespaceManager(xmlDoc.NameTable)
+            xmlNameSpace.AddNamespace("m", MessageNamespace)
+            '-----------------------------------------------------------
+
+            '-- /GetDeviceStatus/Device/AdminInfo/PartsStatus/PartStatus/Platen
+            xmlElement = xmlDoc.SelectSingleNode("//Platen")
+            Try
+                Platen.Open = xmlDoc.SelectSingleNode("//Platen/Open/text()", xmlNameSpace).Value
+                Platen.PaperExist = xmlDoc.SelectSingleNode("//Platen/PaperExist/text()", xmlNameSpace).Value
+
+                ' A missing TemporaryRescue element and an empty one both yield no text node, so
+                ' both take the default.
+                Dim xNode As Xml.XmlNode = xmlDoc.SelectSingleNode("//Platen/TemporaryRescue/text()", xmlNameSpace)
+                If xNode IsNot Nothing Then
+                    Platen.TemporaryRescue = xNode.Value
+                Else
+                    Platen.TemporaryRescue = "Off"
+                End If
+
+                Return True
+            Catch ex As Exception
+                xmlElement = Nothing
+                Return False
+            End Try
+            '-----------------------------------------------------------
+
+        End Function
+
+        ''' <summary>
+        ''' A missing or empty Installed value returns False. Status and Type are read only for an
+        ''' installed key device; otherwise they keep whatever values KeyDevice already had.
+        ''' </summary>
+        Public Shared Function SetDevicePartsStatus_KeyDevice(ByVal xmlMessage As String, _
+                               ByVal MessageNamespace As String, _
+                               ByRef KeyDevice As DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminInfo.PartStatus.CKeyDevice _
+                               ) As Boolean
+            '-----------------------------------------------------------
+            '----------- XmlDocument, XmlNamespaceManager
+            Dim xmlDoc As New Xml.XmlDocument
+            Dim xmlNameSpace As Xml.XmlNamespaceManager
+            Dim xmlElement As Xml.XmlNode
+            xmlDoc.XmlResolver = Nothing
+            xmlDoc.LoadXml(xmlMessage)
+            xmlNameSpace = New Xml.XmlNamespaceManager(xmlDoc.NameTable)
+            xmlNameSpace.AddNamespace("m", MessageNamespace)
+            '-----------------------------------------------------------
+
+            '-- /GetDeviceStatus/Device/AdminInfo/PartsStatus/PartStatus/KeyDevice
+            xmlElement = xmlDoc.SelectSingleNode("//KeyDevice")
+            Try
+                KeyDevice.Installed = xmlDoc.SelectSingleNode("//KeyDevice/Installed/text()", xmlNameSpace).Value
+                ' ToUpper makes the test case-insensitive: "true", "True" and "TRUE" all count as
+                ' installed, while any other text does not.
+                If KeyDevice.Installed.ToUpper = "TRUE" Then
+                    KeyDevice.Status = xmlDoc.SelectSingleNode("//KeyDevice/Status/text()", xmlNameSpace).Value
+                    KeyDevice.Type = xmlDoc.SelectSingleNode("//KeyDevice/Type/text()", xmlNameSpace).Value
+                End If
+                Return True
+            Catch ex As Exception
+                xmlElement = Nothing
+                Return False
+            End Try
+            '-----------------------------------------------------------
+
+        End Function
+
+        ''' <summary>
+        ''' Exist is required, and a missing or empty one returns False. Status and TemporaryRescue
+        ''' are optional and stay unchanged when absent.
+        ''' </summary>
+        Public Shared Function SetDevicePartsStatus_Hdd(ByVal xmlMessage As String, _
+                                                        ByVal MessageNamespace As String, _
+                                                        ByRef Hdd As DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminInfo.PartStatus.CHdd _
+                                                        ) As Boolean
+            '-----------------------------------------------------------
+            '----------- XmlDocument, XmlNamespaceManager
+            Dim xmlDoc As New Xml.XmlDocument
+            Dim xmlNameSpace As Xml.XmlNamespaceManager
+            Dim xmlElement As Xml.XmlNode
+            xmlDoc.XmlResolver = Nothing
+            xmlDoc.LoadXml(xmlMessage)
+            xmlNameSpace = New Xml.XmlNamespaceManager(xmlDoc.NameTable)
+            xmlNameSpace.AddNamespace("m", MessageNamespace)
+            '-----------------------------------------------------------
+
+            '-- /GetDeviceStatus/Device/AdminInfo/PartsStatus/PartStatus/Hdd
+            xmlElement = xmlDoc.SelectSingleNode("//Hdd")
+            Try
+                Hdd.Exist = xmlDoc.SelectSingleNode("//Hdd/Exist/text()", xmlNameSpace).Value
+                xmlElement = xmlDoc.SelectSingleNode("//Hdd/Status")
+                If xmlElement IsNot Nothing Then
+                    Hdd.Status = xmlElement.InnerText
+                End If
+                xmlElement = xmlDoc.SelectSingleNode("//Hdd/TemporaryRescue")
+                If xmlElement IsNot Nothing Then
+                    Hdd.TemporaryRescue = xmlElement.InnerText
+                End If
+                Return True
+            Catch ex As Exception
+                xmlElement = Nothing
+                Return False
+            End Try
+            '-----------------------------------------------------------
+        End Function
+#End Region
+
+    End Class
+End Namespace
