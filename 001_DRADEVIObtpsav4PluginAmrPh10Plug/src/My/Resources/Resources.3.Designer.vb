@@ -6,7 +6,6 @@ Namespace My.Resources
 
     Friend Module Resources
 
-        Private resourceCulture As Global.System.Globalization.CultureInfo
 
         Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_ColumnName_AuthSetting_Copy() As String
             Get
