@@ -463,21 +463,21 @@ Partial Public Class CParameterInfo
         ' 2, Delete to 4, Error to 5 and Overwrite to 6. myEditModeString must therefore have an
         ' upper bound of at least 6. Reordering its entries changes the text shown for each state.
         Select Case objEditFlag
-            Case CEnumDefine.EEditFlag.Add
+            Case CEnumDefine.EEditFlag.Appended
                 Return myEditModeString(0)
-            Case CEnumDefine.EEditFlag.Modify
+            Case CEnumDefine.EEditFlag.Modified
                 Return myEditModeString(1)
-            Case CEnumDefine.EEditFlag.Normal
+            Case CEnumDefine.EEditFlag.Deleted
                 Return myEditModeString(2)
             ' NoChange returns an empty string instead of reading from the array, so an unchanged
             ' row shows no status text.
-            Case CEnumDefine.EEditFlag.NoChange
+            Case CEnumDefine.EEditFlag.NotRegistered
                 Return ""
-            Case CEnumDefine.EEditFlag.Delete
+            Case CEnumDefine.EEditFlag.Registered
                 Return myEditModeString(4)
-            Case CEnumDefine.EEditFlag.Error
+            Case CEnumDefine.EEditFlag.OnError
                 Return myEditModeString(5)
-            Case CEnumDefine.EEditFlag.Overwrite
+            Case CEnumDefine.EEditFlag.OnErrorDuplicate
                 Return myEditModeString(6)
             ' Any other flag value also returns an empty string, not an exception.
             Case Else

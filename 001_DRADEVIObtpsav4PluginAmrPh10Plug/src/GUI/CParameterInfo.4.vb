@@ -957,7 +957,7 @@ Namespace GUI
                 If .LoadConfigList.ItemByFunction(EFunction.BASIC_INFO).DoLoad Then
                     UpdateAdminTree(intEditFlag, objDevice)
                 Else
-                    intEditFlag = EEditFlag.NoEdited Or EEditFlag.NoError
+                    intEditFlag = EEditFlag.Registered
                 End If
             End With
 

@@ -360,7 +360,7 @@ Partial Public Class CParameterInfo
         ' Deleting a server or group entry counts as an error for the admin branch, not as an
         ' edit.
         Select Case enmEditFlag
-            Case EEditFlag.DeleteServer, EEditFlag.DeleteGroup
+            Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
                 Return True
             Case Else
                 Return False
@@ -378,7 +378,7 @@ Partial Public Class CParameterInfo
         ' Only Add, Change and Delete mark an edit. DeleteServer and DeleteGroup belong to
         ' IsAdminSettingError, and any other flag means unchanged.
         Select Case enmEditFlag
-            Case EEditFlag.Add, EEditFlag.Change, EEditFlag.Delete
+            Case EEditFlag.Appended, EEditFlag.Modified, EEditFlag.Deleted
                 Return True
             Case Else
                 Return False

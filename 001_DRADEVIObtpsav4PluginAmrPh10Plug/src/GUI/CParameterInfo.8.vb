@@ -185,7 +185,7 @@ Namespace GUI
 
         End Sub
 
-        Public Function GetAuthModeDisplayExpression(ByVal objAuthSetting As CAuthSetting) As String
+        Public Function GetAuthModeDisplayExpression(ByVal objAuthSetting As DataObjectV41.Device.UserAuth.CAuthSetting) As String
             ' Custom, Server and any unlisted mode all show as an empty string.
             Select Case objAuthSetting.SimpleAuthenticateMode
                 Case CAuthSetting.EAuthModeSimple.None
@@ -207,7 +207,7 @@ Namespace GUI
             End Select
         End Function
 
-        Public Function DoAuthServerSetting(ByVal objAuthSetting As CAuthSetting) As Boolean
+        Public Function DoAuthServerSetting(ByVal objAuthSetting As DataObjectV41.Device.UserAuth.CAuthSetting) As Boolean
             ' Server is the only mode that hides the auth server settings. Custom and unknown
             ' modes fall to Case Else and return True.
             Select Case objAuthSetting.SimpleAuthenticateMode
@@ -228,7 +228,7 @@ Namespace GUI
             End Select
         End Function
 
-        Public Function DoUserSetting(ByVal objAuthSetting As CAuthSetting) As Boolean
+        Public Function DoUserSetting(ByVal objAuthSetting As DataObjectV41.Device.UserAuth.CAuthSetting) As Boolean
             ' User settings apply only to UserAuth and UserAuthAndTrack.
             Select Case objAuthSetting.SimpleAuthenticateMode
                 Case CAuthSetting.EAuthModeSimple.None
@@ -250,7 +250,7 @@ Namespace GUI
             End Select
         End Function
 
-        Public Function DoTrackSetting(ByVal objAuthSetting As CAuthSetting) As Boolean
+        Public Function DoTrackSetting(ByVal objAuthSetting As DataObjectV41.Device.UserAuth.CAuthSetting) As Boolean
             ' Track settings apply only to TrackAccount, TrackPasswordOnly and UserAuthAndTrack.
             Select Case objAuthSetting.SimpleAuthenticateMode
                 Case CAuthSetting.EAuthModeSimple.None
@@ -272,7 +272,7 @@ Namespace GUI
             End Select
         End Function
 
-        Public Function DoAuthSetting(ByVal objAuthSetting As CAuthSetting) As Boolean
+        Public Function DoAuthSetting(ByVal objAuthSetting As DataObjectV41.Device.UserAuth.CAuthSetting) As Boolean
             ' None, Custom and Server give False. Any mode not listed here gives True, so a new
             ' mode is shown by default.
             Select Case objAuthSetting.SimpleAuthenticateMode

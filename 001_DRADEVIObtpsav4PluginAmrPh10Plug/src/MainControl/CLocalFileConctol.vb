@@ -205,7 +205,7 @@ Public Class CLocalFileConctol
             ' "D3" sets a minimum width: 1 becomes "001", 999 stays "999", and 1000 to 2000 keep
             ' four digits, e.g. "2000".
             abbr.AbbrNo = i.ToString("D3")
-            abbr.EditFlag = EEditFlag.ClearData
+            abbr.EditFlag = EEditFlag.NotRegistered
             _Address.AbbrCollection.Add(abbr.Copy)
 
         Next
@@ -215,7 +215,7 @@ Public Class CLocalFileConctol
 
             Dim groupAbbr As CGroupAbbr = New CGroupAbbr
             groupAbbr.GroupAbbrNo = i.ToString("D3")
-            groupAbbr.EditFlag = EEditFlag.ClearData
+            groupAbbr.EditFlag = EEditFlag.NotRegistered
             _Address.GroupAbbrCollection.Add(groupAbbr.Copy)
 
         Next
@@ -225,7 +225,7 @@ Public Class CLocalFileConctol
 
             Dim progKey As CProgramKey = New CProgramKey
             progKey.KeyNo = i.ToString("D3")
-            progKey.EditFlag = EEditFlag.ClearData
+            progKey.EditFlag = EEditFlag.NotRegistered
             _Address.ProgramKeyCollection.Add(progKey.Copy)
 
         Next
@@ -242,7 +242,7 @@ Public Class CLocalFileConctol
             pageName.Index = j.ToString()
             pageName.Name = "PAGE" + j.ToString()
             pageName.IsEntry = True
-            pageName.EditFlag = EEditFlag.UnShowEdit
+            pageName.EditFlag = EEditFlag.Registered
 
             _Address.ProgramPageNameInf.ProgramPageNameList.Add(pageName.Copy)
 
@@ -980,7 +980,7 @@ Public Class CLocalFileConctol
         For i = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1
             Dim abbr As CAbbr = _Device.DeviceData.Address.AbbrCollection.Item(i)
             Select Case abbr.EditFlag
-                Case EEditFlag.Register, EEditFlag.RePrint
+                Case EEditFlag.Modified, EEditFlag.Appended
                     If abbr.SendConfiguration.AddressInfo.SendMode = "Box" Then
                         If abbr.SendConfiguration.AddressInfo.BoxMode.BoxID Is Nothing OrElse _
                         abbr.SendConfiguration.AddressInfo.BoxMode.BoxID.Equals("") Then
@@ -1003,7 +1003,7 @@ Public Class CLocalFileConctol
         For i = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1
             Dim prog As CProgramKey = _Device.DeviceData.Address.ProgramKeyCollection.Item(i)
             Select Case prog.EditFlag
-                Case EEditFlag.Register, EEditFlag.RePrint
+                Case EEditFlag.Modified, EEditFlag.Appended
                     If prog.SendConfiguration.AddressInfo.SendMode = "Box" Then
                         If prog.SendConfiguration.AddressInfo.BoxMode.BoxID Is Nothing OrElse _
                         prog.SendConfiguration.AddressInfo.BoxMode.BoxID.Equals("") Then
@@ -1024,16 +1024,16 @@ Public Class CLocalFileConctol
         For i = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1
             Dim abbr As CAbbr = _Device.DeviceData.Address.AbbrCollection.Item(i)
             Select Case abbr.EditFlag
-                Case EEditFlag.Register, EEditFlag.RePrint
-                    abbr.EditFlag = EEditFlag.UnShowEdit
+                Case EEditFlag.Modified, EEditFlag.Appended
+                    abbr.EditFlag = EEditFlag.Registered
                     Utility.CAddressSetting.UpdateSmbData(abbr.SendConfiguration.AddressInfo)
                 ' A deleted entry is replaced by a blank one that keeps only its AbbrNo and is
                 ' flagged ClearData. The slot stays in the collection and the numbering of the
                 ' other entries is unchanged.
-                Case EEditFlag.Delete
+                Case EEditFlag.Deleted
                     Dim Delabbr As CAbbr = New CAbbr
                     Delabbr.AbbrNo = abbr.AbbrNo
-                    Delabbr.EditFlag = EEditFlag.ClearData
+                    Delabbr.EditFlag = EEditFlag.NotRegistered
                     abbr = Delabbr
                 Case Else
 
@@ -1045,14 +1045,14 @@ Public Class CLocalFileConctol
         For i = 0 To _Device.DeviceData.Address.GroupAbbrCollection.Count - 1
             Dim groupAbbr As CGroupAbbr = _Device.DeviceData.Address.GroupAbbrCollection.Item(i)
             Select Case groupAbbr.EditFlag
-                Case EEditFlag.Register, EEditFlag.RePrint
-                    groupAbbr.EditFlag = EEditFlag.UnShowEdit
+                Case EEditFlag.Modified, EEditFlag.Appended
+                    groupAbbr.EditFlag = EEditFlag.Registered
                 ' A deleted group is replaced by a blank slot that keeps its GroupAbbrNo, as with
                 ' the address book entries.
-                Case EEditFlag.Delete
+                Case EEditFlag.Deleted
                     Dim DelgroupAbbr As CGroupAbbr = New CGroupAbbr
                     DelgroupAbbr.GroupAbbrNo = groupAbbr.GroupAbbrNo
-                    DelgroupAbbr.EditFlag = EEditFlag.ClearData
+                    DelgroupAbbr.EditFlag = EEditFlag.NotRegistered
                     groupAbbr = DelgroupAbbr
                 Case Else
 
@@ -1067,14 +1067,14 @@ Public Class CLocalFileConctol
             Dim prog As CProgramKey = _Device.DeviceData.Address.ProgramKeyCollection.Item(i)
 
             Select Case prog.EditFlag
-                Case EEditFlag.Register, EEditFlag.RePrint
-                    prog.EditFlag = EEditFlag.UnShowEdit
+                Case EEditFlag.Modified, EEditFlag.Appended
+                    prog.EditFlag = EEditFlag.Registered
                     Utility.CAddressSetting.UpdateSmbData(prog.SendConfiguration.AddressInfo)
                 ' A deleted program key is replaced by a blank slot that keeps its KeyNo.
-                Case EEditFlag.Delete
+                Case EEditFlag.Deleted
                     Dim Delprog As CProgramKey = New CProgramKey
                     Delprog.KeyNo = prog.KeyNo
-                    Delprog.EditFlag = EEditFlag.ClearData
+                    Delprog.EditFlag = EEditFlag.NotRegistered
                     prog = Delprog
                 Case Else
 
@@ -1089,13 +1089,13 @@ Public Class CLocalFileConctol
             Dim pageName As CProgramPageName = _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Item(i)
 
             Select Case pageName.EditFlag
-                Case EEditFlag.Register, EEditFlag.RePrint
-                    pageName.EditFlag = EEditFlag.UnShowEdit
+                Case EEditFlag.Modified, EEditFlag.Appended
+                    pageName.EditFlag = EEditFlag.Registered
                 ' A deleted page name is replaced by a blank slot that keeps its Index.
-                Case EEditFlag.Delete
+                Case EEditFlag.Deleted
                     Dim DelpageName As CProgramPageName = New CProgramPageName
                     DelpageName.Index = pageName.Index
-                    DelpageName.EditFlag = EEditFlag.ClearData
+                    DelpageName.EditFlag = EEditFlag.NotRegistered
                     pageName = DelpageName
                 Case Else
 
@@ -1113,15 +1113,15 @@ Public Class CLocalFileConctol
                 Dim subject = .SubjectSettingList.Item(i)
 
                 Select Case subject.EditFlag
-                    Case EEditFlag.Register, EEditFlag.RePrint
-                        subject.EditFlag = EEditFlag.UnShowEdit
+                    Case EEditFlag.Modified, EEditFlag.Appended
+                        subject.EditFlag = EEditFlag.Registered
                     ' Subjects, contents, prefixes and suffixes are cleared on the existing object
                     ' rather than replaced. Only subjects also get Entry set to the string
                     ' "False".
-                    Case EEditFlag.Delete
+                    Case EEditFlag.Deleted
                         subject.Entry = Boolean.FalseString
                         subject.ClearData()
-                        subject.EditFlag = EEditFlag.ClearData
+                        subject.EditFlag = EEditFlag.NotRegistered
                     Case Else
                 End Select
 
@@ -1134,11 +1134,11 @@ Public Class CLocalFileConctol
                 Dim content = .ContentSettingList.Item(i)
 
                 Select Case content.EditFlag
-                    Case EEditFlag.Register, EEditFlag.RePrint
-                        content.EditFlag = EEditFlag.UnShowEdit
-                    Case EEditFlag.Delete
+                    Case EEditFlag.Modified, EEditFlag.Appended
+                        content.EditFlag = EEditFlag.Registered
+                    Case EEditFlag.Deleted
                         content.ClearData()
-                        content.EditFlag = EEditFlag.ClearData
+                        content.EditFlag = EEditFlag.NotRegistered
                     Case Else
                 End Select
 
@@ -1151,11 +1151,11 @@ Public Class CLocalFileConctol
                 Dim prefix = .PrefixSettingList.Item(i)
 
                 Select Case prefix.EditFlag
-                    Case EEditFlag.Register, EEditFlag.RePrint
-                        prefix.EditFlag = EEditFlag.UnShowEdit
-                    Case EEditFlag.Delete
+                    Case EEditFlag.Modified, EEditFlag.Appended
+                        prefix.EditFlag = EEditFlag.Registered
+                    Case EEditFlag.Deleted
                         prefix.ClearData()
-                        prefix.EditFlag = EEditFlag.ClearData
+                        prefix.EditFlag = EEditFlag.NotRegistered
                     Case Else
                 End Select
 
@@ -1167,11 +1167,11 @@ Public Class CLocalFileConctol
                 Dim suffix = .SuffixSettingList.Item(i)
 
                 Select Case suffix.EditFlag
-                    Case EEditFlag.Register, EEditFlag.RePrint
-                        suffix.EditFlag = EEditFlag.UnShowEdit
-                    Case EEditFlag.Delete
+                    Case EEditFlag.Modified, EEditFlag.Appended
+                        suffix.EditFlag = EEditFlag.Registered
+                    Case EEditFlag.Deleted
                         suffix.ClearData()
-                        suffix.EditFlag = EEditFlag.ClearData
+                        suffix.EditFlag = EEditFlag.NotRegistered
                     Case Else
                 End Select
 
@@ -1181,14 +1181,14 @@ Public Class CLocalFileConctol
         '認証方式
         Utility.CAuthSetting.UpdateSmbData(_Device.DeviceData.Authentication.AuthSetting)
         ' The auth setting is marked UnShowEdit whatever its previous flag.
-        _Device.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.UnShowEdit
+        _Device.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Registered
 
         '認証ユーザー
         For i = _Device.DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
             Dim authUser As CUserInfo = _Device.DeviceData.Authentication.UserCollection.Item(i)
 
             Select Case authUser.EditFlag
-                Case EEditFlag.Delete
+                Case EEditFlag.Deleted
                     _Device.DeviceData.Authentication.UserCollection.RemoveAt(i)
                 Case Else
             End Select
@@ -1207,7 +1207,7 @@ Public Class CLocalFileConctol
             For i = 0 To _Device.DeviceData.Authentication.UserCollection.Count - 1
                 Dim authUser As CUserInfo = _Device.DeviceData.Authentication.UserCollection.Item(i)
                 Select Case authUser.EditFlag
-                    Case EEditFlag.Register
+                    Case EEditFlag.Modified
                         Dim box As CBoxInfo = New CBoxInfo
                         box.ComInf.BoxName = authUser.AuthUserSetting.AuthNo
                         box.BoxID = getEmptyBoxId(_Device.DeviceData.DeviceBox.UserBoxList)
@@ -1223,8 +1223,8 @@ Public Class CLocalFileConctol
             Dim authUser As CUserInfo = _Device.DeviceData.Authentication.UserCollection.Item(i)
             ' Deleted users were already removed above, so the Delete case never matches here.
             Select Case authUser.EditFlag
-                Case EEditFlag.Register, EEditFlag.RePrint, EEditFlag.UnShowEdit
-                    authUser.EditFlag = EEditFlag.UnShowEdit
+                Case EEditFlag.Modified, EEditFlag.Appended, EEditFlag.Registered
+                    authUser.EditFlag = EEditFlag.Registered
                     ' Biometric or card data is marked only when AuthData is present and
                     ' non-empty. Nothing or an empty value leaves the user's auth data as it was.
                     If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.IsBiometric() AndAlso authUser.UserAuthData.AuthData IsNot Nothing AndAlso authUser.UserAuthData.AuthData.Length > 0 Then
@@ -1241,7 +1241,7 @@ Public Class CLocalFileConctol
                         authUser.UserAuthData.AuthNo = authUser.AuthUserSetting.AuthNo
                         authUser.AuthUserSetting.CardAuthData = "Exist"
                     End If
-                Case EEditFlag.Delete
+                Case EEditFlag.Deleted
                 Case Else
             End Select
             _Device.DeviceData.Authentication.UserCollection.Item(i) = authUser
@@ -1251,7 +1251,7 @@ Public Class CLocalFileConctol
         For i = _Device.DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
             Dim authTrack As CTrackInfo = _Device.DeviceData.Authentication.TrackCollection.Item(i)
             Select Case authTrack.EditFlag
-                Case EEditFlag.Delete
+                Case EEditFlag.Deleted
                     _Device.DeviceData.Authentication.TrackCollection.RemoveAt(i)
                 Case Else
             End Select
@@ -1262,9 +1262,9 @@ Public Class CLocalFileConctol
             Dim authTrack As CTrackInfo = _Device.DeviceData.Authentication.TrackCollection.Item(i)
             ' Deleted tracks are gone by this point, so only the kept flags reach this Select.
             Select Case authTrack.EditFlag
-                Case EEditFlag.Register, EEditFlag.RePrint, EEditFlag.UnShowEdit
-                    authTrack.EditFlag = EEditFlag.UnShowEdit
-                Case EEditFlag.Delete
+                Case EEditFlag.Modified, EEditFlag.Appended, EEditFlag.Registered
+                    authTrack.EditFlag = EEditFlag.Registered
+                Case EEditFlag.Deleted
                 Case Else
             End Select
             _Device.DeviceData.Authentication.TrackCollection.Item(i) = authTrack
@@ -1287,16 +1287,16 @@ Public Class CLocalFileConctol
             Select Case serverInfo.EditFlag
                 ' UnShowEdit is included, so every kept server ends with IsEntryInfo True, not
                 ' only the ones edited.
-                Case EEditFlag.Register, EEditFlag.RePrint, EEditFlag.UnShowEdit
-                    serverInfo.EditFlag = EEditFlag.UnShowEdit
+                Case EEditFlag.Modified, EEditFlag.Appended, EEditFlag.Registered
+                    serverInfo.EditFlag = EEditFlag.Registered
                     serverInfo.IsEntryInfo = True
                 ' A deleted server becomes a blank entry with the same Index and IsEntryInfo
                 ' False. The list keeps its length.
-                Case EEditFlag.Delete
+                Case EEditFlag.Deleted
                     Dim Delcontent As CAuthenticationServerInfo = New CAuthenticationServerInfo
                     Delcontent.Index = serverInfo.Index
                     Delcontent.IsEntryInfo = False
-                    Delcontent.EditFlag = EEditFlag.ClearData
+                    Delcontent.EditFlag = EEditFlag.NotRegistered
                     serverInfo = Delcontent
                 Case Else
 

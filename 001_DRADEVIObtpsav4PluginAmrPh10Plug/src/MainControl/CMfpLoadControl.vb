@@ -488,21 +488,21 @@ Namespace MainControl
       ' entries are sent as they are.
       For idx = 0 To targetData.Address.AbbrCollection.Count - 1 Step 1
         Dim editFlag As v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag = targetData.Address.AbbrCollection(idx).EditFlag
-        If editFlag = v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Override _
-        OrElse editFlag = v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.New_ Then
+        If editFlag = v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified _
+        OrElse editFlag = v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended Then
           CAddressSetting.UpdateSmbData(targetData.Address.AbbrCollection(idx).SendConfiguration.AddressInfo)
         End If
       Next
       For subIdx = 0 To targetData.Address.ProgramKeyCollection.Count - 1 Step 1
         Dim editFlag As v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag = targetData.Address.ProgramKeyCollection(subIdx).EditFlag
-        If editFlag = v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Override _
-        OrElse editFlag = v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.New_ Then
+        If editFlag = v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified _
+        OrElse editFlag = v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended Then
           CAddressSetting.UpdateSmbData(targetData.Address.ProgramKeyCollection(subIdx).SendConfiguration.AddressInfo)
         End If
       Next
 
       ' Authentication settings are adjusted only when they are new, not when they are overridden.
-      If targetData.Authentication.AuthSetting.EditFlag = v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.New_ Then
+      If targetData.Authentication.AuthSetting.EditFlag = v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended Then
         CAuthSetting.UpdateSmbData(targetData.Authentication.AuthSetting)
       End If
 

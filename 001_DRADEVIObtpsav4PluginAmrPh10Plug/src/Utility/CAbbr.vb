@@ -102,7 +102,7 @@ Namespace Utility
                         ' in use are checked. An entry that passes keeps its current flag, so an
                         ' earlier Error flag is not cleared here.
                         If Not Validator(objAbbr, strErrorResource, sUseBoxID, devDate, IsPrefixSuffix) Then
-                            .EditFlag = EEditFlag.Error
+                            .EditFlag = EEditFlag.OnError
                         End If
                     End If
                 End With
@@ -167,9 +167,9 @@ Namespace Utility
                     ' flag count as empty. Example: 10 rows, 6 of them Normal or Ins, gives 6
                     ' entries and 4 empty.
                     Select Case .EditFlag
-                        Case EEditFlag.Normal, EEditFlag.Ins, EEditFlag.DelIns
+                        Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
                             intEntryCount = intEntryCount + 1
-                        Case EEditFlag.Error, EEditFlag.ModOrNone
+                        Case EEditFlag.OnError, EEditFlag.NotRegistered
                     End Select
                 End With
             Next
@@ -226,8 +226,8 @@ Namespace Utility
                 ' returned. Once no such row remains, the remaining source entries are dropped and
                 ' not counted.
                 For intToStart = intEditStartRow To objToData.Count - 1
-                    If objToData(intToStart).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ModOrNone Then
-                        objFromData(intFromStart).EditFlag = DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Ins
+                    If objToData(intToStart).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
+                        objFromData(intFromStart).EditFlag = DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
                         objFromData(intFromStart).AbbrNo = objToData(intToStart).AbbrNo
                         ' The source entry already carries the slot's number and the Ins flag, so
                         ' the converted entry keeps both. This call also changes the entries in
@@ -237,7 +237,7 @@ Namespace Utility
                         ' certificate expiry is compared with this computer's current time instead
                         ' of a device date.
                         If Not Validator(objToData(intToStart), strErrorResource, Boolean.TrueString, Now.ToString, IsPrefixSUffix) Then
-                            objToData(intToStart).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Error
+                            objToData(intToStart).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
                         End If
                         intEditStartRow = intToStart + 1
                         intCnt = intCnt + 1
@@ -409,7 +409,7 @@ Namespace Utility
 
             ' Neither prompt nor unlinking happens when the edited entry is ModOrNone or its send
             ' group type is unchanged.
-            If objEditAbbr.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ModOrNone Then
+            If objEditAbbr.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                 Return Windows.Forms.DialogResult.OK
             End If
             If newGroupType = oldGroupType Then
@@ -444,8 +444,8 @@ Namespace Utility
                                 Next 'i
                                 If foundIdx <> -1 Then
                                     .AbbrNoList.RemoveAt(foundIdx)
-                                    If .EditFlag = DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DelIns Then
-                                        .EditFlag = DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Normal
+                                    If .EditFlag = DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified Then
+                                        .EditFlag = DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
                                     End If
                                     objectcount -= 1
                                 End If
@@ -577,8 +577,8 @@ Namespace Utility
 
             For intFromStart = 0 To objFromData.Count - 1
                 For intToStart = intEditStartRow To objToData.Count - 1
-                    If objToData(intToStart).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ModOrNone Then
-                        objFromData(intFromStart).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Ins
+                    If objToData(intToStart).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
+                        objFromData(intFromStart).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
                         objFromData(intFromStart).AbbrNo = objToData(intToStart).AbbrNo
                         ' The slot now holds the source entry itself, not a copy made here.
                         objToData(intToStart) = objFromData(intFromStart)
@@ -597,7 +597,7 @@ Namespace Utility
                         ' This uses the same box ID and clock date as the conversion paste. An
                         ' entry that fails stays in the list, flagged Error.
                         If Not Validator(objToData(intToStart), strErrorResource, Boolean.TrueString, Now.ToString, IsPrefixSuffix) Then
-                            objToData(intToStart).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Error
+                            objToData(intToStart).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
                         End If
                         intEditStartRow = intToStart + 1
                         intCnt = intCnt + 1
@@ -616,7 +616,7 @@ Namespace Utility
                     ' Unlike DataCount, this counts Del as a record, so an entry marked for
                     ' deletion is not treated as empty.
                     Select Case .EditFlag
-                        Case EEditFlag.Normal, EEditFlag.Ins, EEditFlag.Del, EEditFlag.DelIns
+                        Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Deleted, EEditFlag.Modified
                             intRecordCount += 1
                     End Select
                 End With

@@ -64,10 +64,10 @@ Public Class CAddressSetting
                     ' this position; otherwise there is nothing to clear, so it stays NoEdit.
                     If objAbbrOriginalCollection(iIndex).IsEntry() Then
                         '"XX" <-") or error'
-                        .EditFlag = EEditFlag.EditFlag_Modify
+                        .EditFlag = EEditFlag.Modified
                     Else
                         'Not ") or error'
-                        .EditFlag = EEditFlag.EditFlag_NoEdit
+                        .EditFlag = EEditFlag.Registered
                     End If
                 ' Entries that are neither errors nor entries are left as they are, and their
                 ' EditFlag is not touched.
@@ -80,12 +80,12 @@ Public Class CAddressSetting
                     Select Case .EditFlag
                         ' An entry already flagged Delete ends as NoEdit. Every other entry
                         ' becomes Modify so that the cleared value is written back.
-                        Case EEditFlag.EditFlag_Delete
+                        Case EEditFlag.Deleted
                             ' Newly entried line in previous operation and delete immediately'
-                            .EditFlag = EEditFlag.EditFlag_NoEdit
+                            .EditFlag = EEditFlag.Registered
                         Case Else
                             ' Accompany deleteion '
-                            .EditFlag = EEditFlag.EditFlag_Modify
+                            .EditFlag = EEditFlag.Modified
                     End Select
                 End If
             End With
@@ -120,22 +120,22 @@ Public Class CAddressSetting
 
                     If objGroupAbbrOriginalCollection(iIndex).IsEntry() Then
                         ' "XX" <-") or error '
-                        .EditFlag = EEditFlag.EditFlag_Modify
+                        .EditFlag = EEditFlag.Modified
                     Else
                         '  Not ")" or error '
-                        .EditFlag = EEditFlag.EditFlag_NoEdit
+                        .EditFlag = EEditFlag.Registered
                     End If
                 ElseIf .IsEntry() Then
                     ' Entry '
                     .SetDefault(False)
 
                     Select Case .EditFlag
-                        Case EEditFlag.EditFlag_Delete
+                        Case EEditFlag.Deleted
                             ' Newly entried line in privious operaion and immediate delete '
-                            .EditFlag = EEditFlag.EditFlag_NoEdit
+                            .EditFlag = EEditFlag.Registered
                         Case Else
                             'Accompany delete'
-                            .EditFlag = EEditFlag.EditFlag_Modify
+                            .EditFlag = EEditFlag.Modified
                     End Select
                 End If
             End With
@@ -169,21 +169,21 @@ Public Class CAddressSetting
 
                     If objProgramKeyOriginalCollection(iIndex).IsEntry Then
                         ' "XX" <-") or error '
-                        .EditFlag = EEditFlag.EditFlag_Modify
+                        .EditFlag = EEditFlag.Modified
                     Else
                         '  Not ")" or error '
-                        .EditFlag = EEditFlag.EditFlag_NoEdit
+                        .EditFlag = EEditFlag.Registered
                     End If
                 ElseIf .IsEntry Then
                     .SetDefault(False)
 
                     Select Case .EditFlag
-                        Case EEditFlag.EditFlag_Delete
+                        Case EEditFlag.Deleted
                             'Newly entried line in privious operatio and delete imediatelly '
-                            .EditFlag = EEditFlag.EditFlag_NoEdit
+                            .EditFlag = EEditFlag.Registered
                         Case Else
                             'Accompany deletion '
-                            .EditFlag = EEditFlag.EditFlag_Modify
+                            .EditFlag = EEditFlag.Modified
 
                     End Select
                 End If

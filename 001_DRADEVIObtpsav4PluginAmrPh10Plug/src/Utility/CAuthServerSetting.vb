@@ -106,7 +106,7 @@ Namespace Utility
 			End If
 
 			If IsDuplicate(objAuthenticationServerInfo, intListIndex, objAuthenticationServerInfoList) Then
-				objAuthenticationServerInfo.EditFlag = CEnumDefine.EEditFlag.ErrorDuplicate
+				objAuthenticationServerInfo.EditFlag = CEnumDefine.EEditFlag.OnErrorDuplicate
 				strErrorResource = "ValidateError_ServerNameDuplicated"
 				' Points the shared validator's error item at the server name for the duplicate
 				' case.
@@ -135,7 +135,7 @@ Namespace Utility
 					' ErrorInput.
 					If .Item(intIdx).IsEntry Then
 						If Not Validator(.Item(intIdx), intIdx, objAuthenticationServerInfoList, strError) Then
-							.Item(intIdx).EditFlag = CEnumDefine.EEditFlag.ErrorInput
+							.Item(intIdx).EditFlag = CEnumDefine.EEditFlag.OnError
 						End If
 					End If
 				Next intIdx

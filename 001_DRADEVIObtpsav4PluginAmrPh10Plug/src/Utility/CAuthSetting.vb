@@ -47,7 +47,7 @@ Namespace Utility
 										objSecurity, _
 										strSecurityErrorResourceList, _
 										objSecurityErrorItemList) Then
-				objAuthSetting.EditFlag = CEnumDefine.EEditFlag.ErrorInput
+				objAuthSetting.EditFlag = CEnumDefine.EEditFlag.OnError
 				Return False
 			End If
 

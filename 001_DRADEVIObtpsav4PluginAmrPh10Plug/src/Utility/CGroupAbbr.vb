@@ -45,9 +45,9 @@ Public Class CGroupAbbr
         Dim objGroupAbbr As DeviceAddress.CGroupAbbr
         For Each objGroupAbbr In objGroupAbbrCollection
             Select Case objGroupAbbr.EditFlag
-                Case EEditFlag.Update, _
-                     EEditFlag.Insert, _
-                     EEditFlag.None
+                Case EEditFlag.Modified, _
+                     EEditFlag.Appended, _
+                     EEditFlag.Registered
                     intEntryCount += 1
             End Select
         Next
@@ -132,7 +132,7 @@ Public Class CGroupAbbr
                         ' A group that still has members is only marked Update. A group left empty
                         ' is reset, and its new flag depends on the flag it had before the reset.
                         If .AbbrNoList.Count > 0 Then
-                            .EditFlag = EEditFlag.Update
+                            .EditFlag = EEditFlag.Modified
                         Else
                             ' Captured before SetDefault so the choice below uses the group's
                             ' state before the reset.
@@ -142,10 +142,10 @@ Public Class CGroupAbbr
                                 ' A group that was only inserted during this edit goes back to
                                 ' Empty. Any other group becomes Delete, and a TSI entry routed to
                                 ' it is reset.
-                                Case EEditFlag.Insert
-                                    .EditFlag = EEditFlag.Empty
+                                Case EEditFlag.Appended
+                                    .EditFlag = EEditFlag.NotRegistered
                                 Case Else
-                                    .EditFlag = EEditFlag.Delete
+                                    .EditFlag = EEditFlag.Deleted
                                     ' IsChkAbbr is False because only TSI entries whose
                                     ' destination is this group matter here; the group's
                                     ' AbbrNoList is already empty.
@@ -243,7 +243,7 @@ Public Class CGroupAbbr
 
         ' Returns No only when the user declines the send-group change; every other path returns
         ' OK.
-        If (objEditGroupAbbr.EditFlag = EEditFlag.Empty) Then
+        If (objEditGroupAbbr.EditFlag = EEditFlag.NotRegistered) Then
             ' 新規作成時は何もしない
             Return DialogResult.OK
         End If
@@ -293,12 +293,12 @@ Public Class CGroupAbbr
             Select Case objGroupAbbr.EditFlag
                 ' Update and None become Delete. Insert, Deleted and Invalid become Empty. Empty
                 ' and Delete keep their flag. Linked one-touch keys are cleared in every case.
-                Case EEditFlag.Update, EEditFlag.None
-                    .EditFlag = EEditFlag.Delete
-                Case EEditFlag.Insert
-                    .EditFlag = EEditFlag.Empty
-                Case EEditFlag.Deleted, EEditFlag.Invalid
-                    .EditFlag = EEditFlag.Empty
+                Case EEditFlag.Modified, EEditFlag.Registered
+                    .EditFlag = EEditFlag.Deleted
+                Case EEditFlag.Appended
+                    .EditFlag = EEditFlag.NotRegistered
+                Case EEditFlag.Deleted, EEditFlag.OnError
+                    .EditFlag = EEditFlag.NotRegistered
             End Select
 
             .SetDefault(False)

@@ -141,7 +141,7 @@ Public Class CProgramKey
                     ' strErrorResource is reused across keys. This is fine because Validator
                     ' clears it at the start of each call.
                     If Validator(objProgramKey, strErrorResource, sUseBoxID, False, devDate, IsPrefixSuffix) = False Then
-                        .EditFlag = CEnumDefine.EEditFlag.UnExecutable
+                        .EditFlag = CEnumDefine.EEditFlag.OnError
                     End If
                 End If
             End With
@@ -160,11 +160,11 @@ Public Class CProgramKey
 
         For Each objProgramKey As Address.CProgramKey In objProgramKeyCollection
             Select Case objProgramKey.EditFlag
-                Case CEnumDefine.EEditFlag.None
+                Case CEnumDefine.EEditFlag.Registered
                     intEntryCount += 1
-                Case CEnumDefine.EEditFlag.Added
+                Case CEnumDefine.EEditFlag.Appended
                     intEntryCount += 1
-                Case CEnumDefine.EEditFlag.Changed
+                Case CEnumDefine.EEditFlag.Modified
                     intEntryCount += 1
             End Select
         Next
@@ -240,8 +240,8 @@ Public Class CProgramKey
                             Dim currentEditFlag As CEnumDefine.EEditFlag = .EditFlag
                             .SetDefault(False)
                             Select Case currentEditFlag
-                                Case CEnumDefine.EEditFlag.Added
-                                    .EditFlag = CEnumDefine.EEditFlag.NoAddOrDel
+                                Case CEnumDefine.EEditFlag.Appended
+                                    .EditFlag = CEnumDefine.EEditFlag.NotRegistered
                                 Case Else
                                     .EditFlag = CEnumDefine.EEditFlag.Deleted
                             End Select
@@ -315,8 +315,8 @@ Public Class CProgramKey
                             Dim currentEditFlag As CEnumDefine.EEditFlag = .EditFlag
                             .SetDefault(False)
                             Select Case currentEditFlag
-                                Case CEnumDefine.EEditFlag.Added
-                                    .EditFlag = CEnumDefine.EEditFlag.NoAddOrDel
+                                Case CEnumDefine.EEditFlag.Appended
+                                    .EditFlag = CEnumDefine.EEditFlag.NotRegistered
                                 Case Else
                                     .EditFlag = CEnumDefine.EEditFlag.Deleted
                             End Select
@@ -1292,14 +1292,14 @@ Public Class CProgramKey
     Public Shared Sub DeleteProgramKey(ByVal objProgramKey As Address.CProgramKey)
         With objProgramKey
             Select Case .EditFlag
-                Case CEnumDefine.EEditFlag.None _
-                , CEnumDefine.EEditFlag.Changed
+                Case CEnumDefine.EEditFlag.Registered _
+                , CEnumDefine.EEditFlag.Modified
                     .EditFlag = CEnumDefine.EEditFlag.Deleted
-                Case CEnumDefine.EEditFlag.Added
-                    .EditFlag = CEnumDefine.EEditFlag.NoAddOrDel
-                Case CEnumDefine.EEditFlag.UnExecutable _
-                , CEnumDefine.EEditFlag.UnExecutable_Changed
-                    .EditFlag = CEnumDefine.EEditFlag.NoAddOrDel
+                Case CEnumDefine.EEditFlag.Appended
+                    .EditFlag = CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError _
+                , CEnumDefine.EEditFlag.OnErrorDuplicate
+                    .EditFlag = CEnumDefine.EEditFlag.NotRegistered
             End Select
             ' The name is cleared before SettingDefault because SettingDefault keeps whatever name
             ' the key holds.

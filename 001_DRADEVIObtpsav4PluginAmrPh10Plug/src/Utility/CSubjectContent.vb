@@ -105,7 +105,7 @@ Namespace Utility
 
                         ' Only failures are marked. A valid entry is not reset, so an ERR flag set
                         ' earlier stays until something else clears it.
-                        objPageNameList.Item(i).EditFlag = EEditFlag.ERR
+                        objPageNameList.Item(i).EditFlag = EEditFlag.OnError
 
                     End If
 

@@ -45,7 +45,7 @@ Namespace Utility
 
             '入力されたTrack情報項目チェック
             If Define.Validater.Execute(objAuthSetting, objTrackInfo.TrackSetting) = False Then
-                objTrackInfo.EditFlag = EEditFlag.ERROR
+                objTrackInfo.EditFlag = EEditFlag.OnError
                 strErrorResource = CValidateError.ToResource(Define.Validater.ErrorStatus, Define.Validater.ErrorFormatPatternValue)
                 Return False
             End If
@@ -56,14 +56,14 @@ Namespace Utility
                 ' validation sets its own item, so this is needed only for the checks that follow
                 ' it.
                 Define.Validater.ErrorItem_TRACK_SETTING = Define.Constant.Fixed.TRACK_SETTING.TrackPassword
-                objTrackInfo.EditFlag = EEditFlag.ERROR
+                objTrackInfo.EditFlag = EEditFlag.OnError
                 strErrorResource = "Error_PasswordAgreement"
                 Return False
             End If
 
             '重複のチェック
             If IsDuplicate(objTrackInfo, intListIndex, objTrackCollection, objAuthSetting.TrackMode.TrackType) Then
-                objTrackInfo.EditFlag = EEditFlag.DUPLICATE
+                objTrackInfo.EditFlag = EEditFlag.OnErrorDuplicate
 
                 'エラーメッセージを返すクラス内の静的変数に値を設定する
                 If objAuthSetting.TrackMode.TrackType = "Password" Then
@@ -95,7 +95,7 @@ Namespace Utility
             ' recorded only in each EditFlag; the return value is not used.
             For Each objTrackInfo As CTrackInfo In objTrackCollection
                 Select Case objTrackInfo.EditFlag
-                    Case EEditFlag.NEW  '入力チェック後、データチェックを行う。
+                    Case EEditFlag.Appended  '入力チェック後、データチェックを行う。
                         If Not objTrackInfo Is Nothing Then
                             InitLimitValue(objTrackInfo.TrackSetting)
                         End If
@@ -127,7 +127,7 @@ Namespace Utility
                     End If
 
                     'データが削除されていなければCheck
-                    If .Item(intIndex).EditFlag <> EEditFlag.DELETE Then
+                    If .Item(intIndex).EditFlag <> EEditFlag.Deleted Then
                         ' The flag is recomputed only when validation passes. A failing entry
                         ' keeps the ERROR or DUPLICATE flag that Validator set.
                         If Validator(objAuthSetting, objSecurity, .Item(intIndex), intIndex, objTrackCollection, strErrorResource) Then
@@ -137,12 +137,12 @@ Namespace Utility
                             ' the original at the same index, so reordering the list marks entries
                             ' as EDIT.
                             If intIndex > objOriginalTrackCollection.Count - 1 Then
-                                .Item(intIndex).EditFlag = EEditFlag.NEW
+                                .Item(intIndex).EditFlag = EEditFlag.Appended
                             Else
                                 If .Item(intIndex).Equals(objOriginalTrackCollection.Item(intIndex)) Then
-                                    .Item(intIndex).EditFlag = EEditFlag.READ
+                                    .Item(intIndex).EditFlag = EEditFlag.Registered
                                 Else
-                                    .Item(intIndex).EditFlag = EEditFlag.EDIT
+                                    .Item(intIndex).EditFlag = EEditFlag.Modified
                                 End If
                             End If
                         End If
@@ -307,7 +307,7 @@ Namespace Utility
             ' the source count, because every item is added.
             For intLoop As Integer = 0 To objFromData.Count - 1
                 Dim objTrackInfo As New CTrackInfo
-                objTrackInfo.EditFlag = EEditFlag.NEW
+                objTrackInfo.EditFlag = EEditFlag.Appended
 
                 ' Convert設定
                 DRADEVIO.bt.psa.v4.DataConvertV41.UnityToUnity.V20toV41.UserAuth.CTrack.ConvertTrackSetting(objFromData.Item(intLoop).TrackSetting, _
@@ -335,7 +335,7 @@ Namespace Utility
             Dim intDataCount As Integer = 0
 
             For intLoop As Integer = 0 To objFromData.Count - 1
-                objFromData.Item(intLoop).EditFlag = EEditFlag.NEW
+                objFromData.Item(intLoop).EditFlag = EEditFlag.Appended
 
                 If blnDoEnableInit Then
                     With objFromData.Item(intLoop).TrackSetting

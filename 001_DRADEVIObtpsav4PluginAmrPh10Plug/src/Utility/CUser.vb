@@ -89,7 +89,7 @@ Public Class CUser
 
         'Check All
         If Not Define.Validater.Execute(objUserInfo.AuthUserSetting) Then
-            objUserInfo.EditFlag = EEditFlag.InputError
+            objUserInfo.EditFlag = EEditFlag.OnError
             strErrorResource = CValidateError.ToResource(Define.Validater.ErrorStatus, Define.Validater.ErrorFormatPatternValue)
             Return False
         End If
@@ -100,7 +100,7 @@ Public Class CUser
                 Define.Validater.ErrorItem_AUTH_USER_SETTING = Define.constant.Fixed.AUTH_USER_SETTING.Password
 
                 'エラーフラグ BUG-185
-                objUserInfo.EditFlag = EEditFlag.InputError
+                objUserInfo.EditFlag = EEditFlag.OnError
 
                 strErrorResource = "Error_PasswordAgreement"
                 Return False
@@ -125,7 +125,7 @@ Public Class CUser
                 If blnTargetNameFound = False Then
 
                     'エラーフラグ BUG-185
-                    objUserInfo.EditFlag = EEditFlag.InputError
+                    objUserInfo.EditFlag = EEditFlag.OnError
 
                     strErrorResource = "ValidateError_TrackNameNoEntry"
                     Return False
@@ -167,7 +167,7 @@ Public Class CUser
             ' A repeated name sets ReferError, not InputError.
             If intUserNameCheck > -1 Then
                 'エラーフラグ BUG-185
-                objUserInfo.EditFlag = EEditFlag.ReferError
+                objUserInfo.EditFlag = EEditFlag.OnErrorDuplicate
 
                 strErrorResource = "ValidateError_UserNameDuplicated"
 
@@ -301,7 +301,7 @@ Public Class CUser
         For Each objUserInfo As CUserInfo In objUserCollection
 
             With objUserInfo
-                If .EditFlag = EEditFlag.Added Then
+                If .EditFlag = EEditFlag.Appended Then
                     If Not objUserInfo Is Nothing Then
                         InitLimitValue(objUserInfo.AuthUserSetting)
                     End If
@@ -369,11 +369,11 @@ Public Class CUser
                         ' count as Saved, and all others count as Edited. A row that fails
                         ' validation keeps the flag Validator gave it.
                         If intLoopIndex > objOriginalUserCollection.Count - 1 Then
-                            objUserCollection(intLoopIndex).EditFlag = EEditFlag.Added
+                            objUserCollection(intLoopIndex).EditFlag = EEditFlag.Appended
                         ElseIf objUserCollection(intLoopIndex).Equals(objOriginalUserCollection(intLoopIndex)) Then
-                            objUserCollection(intLoopIndex).EditFlag = EEditFlag.Saved
+                            objUserCollection(intLoopIndex).EditFlag = EEditFlag.Registered
                         Else
-                            objUserCollection(intLoopIndex).EditFlag = EEditFlag.Edited
+                            objUserCollection(intLoopIndex).EditFlag = EEditFlag.Modified
                         End If
                     End If
 
@@ -520,7 +520,7 @@ Public Class CUser
             With objFromData(intLoopIndex)
 
                 'EditFlagを「Add Mode」に変更する
-                .EditFlag = EEditFlag.Added
+                .EditFlag = EEditFlag.Appended
 
                 InitReferGroupList(objFromData(intLoopIndex))
 

@@ -294,9 +294,9 @@ Public Class CFileImport
         For nAI = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1
             ' A Delete flag carried in from the file becomes NoEdit. Entries with any other flag
             ' keep the value they were read with.
-            If _Device.DeviceData.Address.AbbrCollection(nAI).EditFlag = EEditFlag.Delete Then
+            If _Device.DeviceData.Address.AbbrCollection(nAI).EditFlag = EEditFlag.Deleted Then
                 '' Set Flag 
-                _Device.DeviceData.Address.AbbrCollection(nAI).EditFlag = EEditFlag.NoEdit
+                _Device.DeviceData.Address.AbbrCollection(nAI).EditFlag = EEditFlag.Registered
             End If
         Next
 
@@ -304,9 +304,9 @@ Public Class CFileImport
         ' GroupAbbrCollection
         '----------------------------------------------------------
         For nGI = 0 To _Device.DeviceData.Address.GroupAbbrCollection.Count - 1
-            If _Device.DeviceData.Address.GroupAbbrCollection(nGI).EditFlag = EEditFlag.Delete Then
+            If _Device.DeviceData.Address.GroupAbbrCollection(nGI).EditFlag = EEditFlag.Deleted Then
                 '' Set Flag 
-                _Device.DeviceData.Address.GroupAbbrCollection(nGI).EditFlag = EEditFlag.NoEdit
+                _Device.DeviceData.Address.GroupAbbrCollection(nGI).EditFlag = EEditFlag.Registered
             End If
         Next
 
@@ -314,9 +314,9 @@ Public Class CFileImport
         ' ProgramKeyCollection
         '----------------------------------------------------------
         For nPKI = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1
-            If _Device.DeviceData.Address.ProgramKeyCollection(nPKI).EditFlag = EEditFlag.Delete Then
+            If _Device.DeviceData.Address.ProgramKeyCollection(nPKI).EditFlag = EEditFlag.Deleted Then
                 '' Set Flag 
-                _Device.DeviceData.Address.ProgramKeyCollection(nPKI).EditFlag = EEditFlag.NoEdit
+                _Device.DeviceData.Address.ProgramKeyCollection(nPKI).EditFlag = EEditFlag.Registered
             End If
         Next
 
@@ -324,9 +324,9 @@ Public Class CFileImport
         ' ProgramPageNameList
         '----------------------------------------------------------
         For nPGNI = 0 To _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Count - 1
-            If _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(nPGNI).EditFlag = EEditFlag.Delete Then
+            If _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(nPGNI).EditFlag = EEditFlag.Deleted Then
                 '' Set Flag 
-                _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(nPGNI).EditFlag = EEditFlag.NoEdit
+                _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(nPGNI).EditFlag = EEditFlag.Registered
             End If
         Next
 
@@ -334,9 +334,9 @@ Public Class CFileImport
         ' SubjectSettingList
         '----------------------------------------------------------
         For nSJSI = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Count - 1
-            If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(nSJSI).EditFlag = EEditFlag.Delete Then
+            If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(nSJSI).EditFlag = EEditFlag.Deleted Then
                 '' Set Flag 
-                _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(nSJSI).EditFlag = EEditFlag.NoEdit
+                _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(nSJSI).EditFlag = EEditFlag.Registered
             End If
         Next
 
@@ -344,9 +344,9 @@ Public Class CFileImport
         ' ContentSettingList
         '----------------------------------------------------------
         For nCSI = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Count - 1
-            If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(nCSI).EditFlag = EEditFlag.Delete Then
+            If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(nCSI).EditFlag = EEditFlag.Deleted Then
                 '' Set Flag 
-                _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(nCSI).EditFlag = EEditFlag.NoEdit
+                _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(nCSI).EditFlag = EEditFlag.Registered
             End If
         Next
 
@@ -354,9 +354,9 @@ Public Class CFileImport
         ' PrefixSettingList
         '----------------------------------------------------------
         For nPSI = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Count - 1
-            If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(nPSI).EditFlag = EEditFlag.Delete Then
+            If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(nPSI).EditFlag = EEditFlag.Deleted Then
                 '' Set Flag 
-                _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(nPSI).EditFlag = EEditFlag.NoEdit
+                _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(nPSI).EditFlag = EEditFlag.Registered
             End If
         Next
 
@@ -364,9 +364,9 @@ Public Class CFileImport
         ' SuffixSettingList
         '----------------------------------------------------------
         For nSSI = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Count - 1
-            If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(nSSI).EditFlag = EEditFlag.Delete Then
+            If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(nSSI).EditFlag = EEditFlag.Deleted Then
                 '' Set Flag 
-                _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(nSSI).EditFlag = EEditFlag.NoEdit
+                _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(nSSI).EditFlag = EEditFlag.Registered
             End If
         Next
 
@@ -376,7 +376,7 @@ Public Class CFileImport
         For nAI = 0 To _Device.DeviceDataB02.Address.AbbrCollection.Count - 1
             '' Add Flag
             _Device.DeviceDataB02.Address.AbbrCollection(nAI) = New DataObjectV41.Device.Address.CAbbr
-            _Device.DeviceDataB02.Address.AbbrCollection(nAI).EditFlag = EEditFlag.Add
+            _Device.DeviceDataB02.Address.AbbrCollection(nAI).EditFlag = EEditFlag.NotRegistered
         Next
 
         '----------------------------------------------------------
@@ -385,7 +385,7 @@ Public Class CFileImport
         For nGI = 0 To _Device.DeviceDataB02.Address.GroupAbbrCollection.Count - 1
             '' Add Flag
             _Device.DeviceDataB02.Address.GroupAbbrCollection(nGI) = New DataObjectV41.Device.Address.CGroupAbbr
-            _Device.DeviceDataB02.Address.GroupAbbrCollection(nGI).EditFlag = EEditFlag.Add
+            _Device.DeviceDataB02.Address.GroupAbbrCollection(nGI).EditFlag = EEditFlag.NotRegistered
         Next
 
         '----------------------------------------------------------
@@ -394,7 +394,7 @@ Public Class CFileImport
         For nPKI = 0 To _Device.DeviceDataB02.Address.ProgramKeyCollection.Count - 1
             '' Add Flag
             _Device.DeviceDataB02.Address.ProgramKeyCollection(nPKI) = New DataObjectV41.Device.Address.CProgramKey
-            _Device.DeviceDataB02.Address.ProgramKeyCollection(nPKI).EditFlag = EEditFlag.Add
+            _Device.DeviceDataB02.Address.ProgramKeyCollection(nPKI).EditFlag = EEditFlag.NotRegistered
         Next
 
         '----------------------------------------------------------
@@ -403,7 +403,7 @@ Public Class CFileImport
         For nPGNI = 0 To _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList.Count - 1
             '' Add Flag
             _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList(nPGNI) = New DataObjectV41.Device.Address.Parameter.CProgramPageName
-            _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList(nPGNI).EditFlag = EEditFlag.Add
+            _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList(nPGNI).EditFlag = EEditFlag.NotRegistered
         Next
 
         '----------------------------------------------------------
@@ -412,7 +412,7 @@ Public Class CFileImport
         For nSJSI = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Count - 1
             '' Add Flag
             _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(nSJSI) = New DataObjectV41.Device.AdminSetting.Permanent.Parameter.CSubjectSetting
-            _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(nSJSI).EditFlag = EEditFlag.Add
+            _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(nSJSI).EditFlag = EEditFlag.NotRegistered
         Next
 
         '----------------------------------------------------------
@@ -421,7 +421,7 @@ Public Class CFileImport
         For nCSI = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Count - 1
             '' Add Flag
             _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(nCSI) = New DataObjectV41.Device.AdminSetting.Permanent.Parameter.CContentSetting
-            _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(nCSI).EditFlag = EEditFlag.Add
+            _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(nCSI).EditFlag = EEditFlag.NotRegistered
         Next
 
         '----------------------------------------------------------
@@ -430,7 +430,7 @@ Public Class CFileImport
         For nPSI = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Count - 1
             '' Add Flag
             _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(nPSI) = New DataObjectV41.Device.AdminSetting.Permanent.Parameter.CPrefixSetting
-            _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(nPSI).EditFlag = EEditFlag.Add
+            _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(nPSI).EditFlag = EEditFlag.NotRegistered
         Next
 
         '----------------------------------------------------------
@@ -439,7 +439,7 @@ Public Class CFileImport
         For nSSI = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Count - 1
             '' Add Flag
             _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(nSSI) = New DataObjectV41.Device.AdminSetting.Permanent.Parameter.CSuffixSetting
-            _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(nSSI).EditFlag = EEditFlag.Add
+            _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(nSSI).EditFlag = EEditFlag.NotRegistered
         Next
 
         ' B01 is copied from the rebuilt baseline only after all placeholders are in place, so B01

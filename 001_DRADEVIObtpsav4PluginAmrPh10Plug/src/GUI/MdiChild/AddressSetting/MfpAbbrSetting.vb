@@ -183,7 +183,7 @@ Public Class MfpAbbrSetting
         End With
     End Sub
 
-    Default Private Property GetAbbr(ByVal intObjectIndex As Integer) As DataObjectV41.Device.Address.CAbbr
+    Private Property GetAbbr(ByVal intObjectIndex As Integer) As DataObjectV41.Device.Address.CAbbr
         Get
             Return Me.m_DeviceInfo.DeviceData.Address.AbbrCollection(intObjectIndex)
         End Get
@@ -399,10 +399,10 @@ Public Class MfpAbbrSetting
                     .EditFlag = enmEditFlag
                 Else
                     Select Case enmEditFlag
-                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Export '3
-                            .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Imported '4
-                            .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NewItem
+                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered '3
+                            .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered '4
+                            .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
                     End Select
                 End If
             End With
@@ -439,10 +439,10 @@ Public Class MfpAbbrSetting
                     .EditFlag = enmEditFlag
                 Else
                     Select Case enmEditFlag
-                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Export '3
-                            .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Imported '4
-                            .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NewItem
+                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered '3
+                            .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered '4
+                            .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
                     End Select
                 End If
             End With
@@ -517,10 +517,10 @@ Public Class MfpAbbrSetting
                             .EditAbbr.EditFlag = enmEditFlag
                         Else
                             Select Case enmEditFlag
-                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Export '3
-                                    .EditAbbr.EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Imported '4
-                                    .EditAbbr.EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NewItem
+                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered '3
+                                    .EditAbbr.EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered '4
+                                    .EditAbbr.EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
                             End Select
                         End If
 
@@ -915,12 +915,12 @@ Public Class MfpAbbrSetting
                     ' NoEdit and Export become Delete. NewItem, Error and Warning become Imported.
                     ' SetDefault then clears the entry data.
                     Select Case .EditFlag
-                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NoEdit, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Export
-                            .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
-                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NewItem
-                            .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Imported
-                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Error, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Warning
-                            .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Imported
+                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                            .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                            .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                            .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     End Select
                     .SetDefault(False)
 
@@ -1036,7 +1036,7 @@ Public Class MfpAbbrSetting
                 strSearchKeyTemp = .Item(intObjectIndex).AbbrNo
                 .Item(intObjectIndex) = pasteList.Item(i).Copy
                 With .Item(intObjectIndex)
-                    .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NewItem
+                    .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
                     .AbbrNo = strSearchKeyTemp
                     .SendConfiguration.AddressInfo.SmimeSetting.AddressNo = strSearchKeyTemp
 
@@ -1079,7 +1079,7 @@ Public Class MfpAbbrSetting
 
                 'validation checkとエラーメッセージの取得処理を追加
                 If Not CAbbr.Validator(.Item(intObjectIndex), msg, "", strDateSet, m_ParameterInfo.IsSupportPrefixSuffix(m_DeviceInfo)) Then
-                    .Item(intObjectIndex).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Error
+                    .Item(intObjectIndex).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
                 End If
 
             End With
@@ -1115,7 +1115,7 @@ Public Class MfpAbbrSetting
                 With m_DeviceInfo.DeviceData.Address.AbbrCollection(GetObjectIndex(lstDial.Items(intListIndex)))
                     ' Slots flagged Delete are skipped, so an entry waiting for deletion is never
                     ' overwritten by a paste.
-                    If Not .IsExist And (.EditFlag <> DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete) Then
+                    If Not .IsExist And (.EditFlag <> DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted) Then
                         intNewFirstListIndex = intListIndex
                         Exit For
                     End If
@@ -1310,9 +1310,9 @@ Public Class MfpAbbrSetting
 
                 ' A slot that is not NewItem is marked Delete. A NewItem slot has no earlier state
                 ' to remove, so it is only reset to defaults.
-                If Me.GetAbbr(intObjectIndex).EditFlag <> DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NewItem Then
-                    Me.GetAbbr(intObjectIndex).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
-                ElseIf Me.GetAbbr(intObjectIndex).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NewItem Then
+                If Me.GetAbbr(intObjectIndex).EditFlag <> DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended Then
+                    Me.GetAbbr(intObjectIndex).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                ElseIf Me.GetAbbr(intObjectIndex).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     Me.GetAbbr(intObjectIndex).SetDefault(False)
                 End If
 
@@ -1322,7 +1322,7 @@ Public Class MfpAbbrSetting
                 Me.GetAbbr(CInt(abb_no_cng) - 1) = objOldAbbr.Copy
                 Me.GetAbbr(CInt(abb_no_cng) - 1).AbbrNo = abb_no_cng '被変更先の短縮番号への入れ込み
 
-                Me.GetAbbr(CInt(abb_no_cng) - 1).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NewItem
+                Me.GetAbbr(CInt(abb_no_cng) - 1).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
                 Me.GetAbbr(CInt(abb_no_cng) - 1).OldAbbrNo = abb_no_old
 
                 ' This must run after the target slot is written, because the S/MIME step reads
@@ -1432,7 +1432,7 @@ Public Class MfpAbbrSetting
                         End If
                     Next
                     If rtn_change = True Then
-                        .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NoEdit
+                        .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' Program keys that point at a changed group keep the same group number.
                         ' They are only re-flagged, through changeAbbrLink_ProgramByGroup.
                         If DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Utility.CProgramKey.IsFoundLinkGroupAbbrData(Me.m_DeviceInfo.DeviceData.Address.ProgramKeyCollection, .GroupAbbrNo) Then
@@ -1465,7 +1465,7 @@ Public Class MfpAbbrSetting
                     End With
 
                     If rtn_change = True Then
-                        .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NoEdit
+                        .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
                 End If
             End With
@@ -1491,7 +1491,7 @@ Public Class MfpAbbrSetting
                     End With
 
                     If rtn_change = True Then
-                        .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NoEdit
+                        .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
                 End If
             End With
@@ -1545,7 +1545,7 @@ Public Class MfpAbbrSetting
                     Select Case .AbbrCollection(intListIndex).EditFlag
                         ' Every flag other than NoEdit, NewItem, Delete and Export counts as free
                         ' space for an import.
-                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NoEdit, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NewItem, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Export
+                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
                         Case Else
                             intNumofBlank += 1
                     End Select

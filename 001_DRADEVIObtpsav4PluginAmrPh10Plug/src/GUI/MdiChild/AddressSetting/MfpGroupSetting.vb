@@ -13,7 +13,7 @@ Namespace GUI.MdiChild.AddressSetting
 ''' </summary>
 ''' <remarks></remarks>
 Partial Public Class MfpGroupSetting
-    Inherits GUI.MdiChild.AddressSetting.AbstractMfpView
+    Inherits DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.GUI.MdiChild.AbstractMfpView
 
 #Region "メンバ変数"
     Private myEmptyCount As Integer
@@ -397,13 +397,13 @@ Partial Public Class MfpGroupSetting
                             Select Case objEditFlag
 
                                     '登録済みの場合
-                                Case CEnumDefine.EEditFlag.Entry
-                                    .EditGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Edit
+                                Case CEnumDefine.EEditFlag.Registered
+                                    .EditGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Modified
 
                                     '未登録の場合
-                                Case CEnumDefine.EEditFlag.ToNull
+                                Case CEnumDefine.EEditFlag.NotRegistered
 
-                                    .EditGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Append
+                                    .EditGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Appended
                             End Select
 
 
@@ -492,13 +492,13 @@ Partial Public Class MfpGroupSetting
                             Select Case objEditFlag
 
                                     '登録済みの場合
-                                Case CEnumDefine.EEditFlag.Entry
-                                    tmpGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Edit
+                                Case CEnumDefine.EEditFlag.Registered
+                                    tmpGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Modified
 
                                     '未登録の場合
-                                Case CEnumDefine.EEditFlag.ToNull
+                                Case CEnumDefine.EEditFlag.NotRegistered
 
-                                    tmpGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Append
+                                    tmpGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Appended
                             End Select
 
                         End If
@@ -567,7 +567,7 @@ Partial Public Class MfpGroupSetting
                 Else
 
                     ' 編集ボタンの制御
-                    If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Delete Then
+                    If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Deleted Then
                         SetEnabledEditButton(False)
                     Else
                         SetEnabledEditButton(True)
@@ -580,7 +580,7 @@ Partial Public Class MfpGroupSetting
                     SetEnabledCopyButton(False)
 
                     ' 貼り付けボタンの制御
-                    If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Delete Then
+                    If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Deleted Then
                         SetEnabledPasteButton(False)
                     Else
                         ' Paste needs a non-empty buffer that fits into the free rows from the
@@ -871,16 +871,16 @@ Partial Public Class MfpGroupSetting
                     ' added in this session (Append, AddAndEdit, AddAndDelete) go back to ToNull.
                     ' Any other flag is left as it is.
                     Select Case .EditFlag
-                        Case CEnumDefine.EEditFlag.Edit, CEnumDefine.EEditFlag.Entry
-                            .EditFlag = CEnumDefine.EEditFlag.Delete
+                        Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
+                            .EditFlag = CEnumDefine.EEditFlag.Deleted
 
-                        Case CEnumDefine.EEditFlag.Append
-                            .EditFlag = CEnumDefine.EEditFlag.ToNull
+                        Case CEnumDefine.EEditFlag.Appended
+                            .EditFlag = CEnumDefine.EEditFlag.NotRegistered
 
-                        Case CEnumDefine.EEditFlag.AddAndEdit, CEnumDefine.EEditFlag.AddAndDelete
+                        Case CEnumDefine.EEditFlag.OnError, CEnumDefine.EEditFlag.OnErrorDuplicate
                             ' Entries added in this session were never on the device, so they
                             ' return to unused rather than being marked for deletion.
-                            .EditFlag = CEnumDefine.EEditFlag.ToNull
+                            .EditFlag = CEnumDefine.EEditFlag.NotRegistered
 
                     End Select
 
@@ -1008,7 +1008,7 @@ Partial Public Class MfpGroupSetting
 
                 With .Item(intObjectIndex)
                     '編集状態の設定
-                    .EditFlag = CEnumDefine.EEditFlag.Append
+                    .EditFlag = CEnumDefine.EEditFlag.Appended
                     ' The slot takes the copied content but keeps its own GroupAbbrNo, so the
                     ' number stays tied to the row position that the Tag relies on. The flag is
                     ' always Append, whatever the slot held before.

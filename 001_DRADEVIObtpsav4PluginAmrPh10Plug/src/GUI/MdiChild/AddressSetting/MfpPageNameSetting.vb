@@ -144,9 +144,9 @@ Namespace GUI.MdiChild.AddressSetting
             With objPageNameSetting
                 ' DeleteEntry shows the no-entry icon, so only Delete shows the delete icon.
                 Select Case .EditFlag
-                    Case CEnumDefine.EEditFlag.DeleteEntry
+                    Case CEnumDefine.EEditFlag.NotRegistered
                         Return ICON_DEFAULT
-                    Case CEnumDefine.EEditFlag.Delete
+                    Case CEnumDefine.EEditFlag.Deleted
                         Return ICON_DELETE
                     Case Else
                         If Not .IsEntry Then
@@ -239,7 +239,7 @@ Namespace GUI.MdiChild.AddressSetting
         '----------------------------------------------------------------------
         'インデックスからのデータへアクセス
         '----------------------------------------------------------------------
-        Private Default Property GetObject( _
+        Private Property GetObject( _
                     ByVal intObjectIndex As Integer _
                 ) As CProgramPageName
 
@@ -415,15 +415,15 @@ Namespace GUI.MdiChild.AddressSetting
                         Select Case .EditFlag
                             ' Each state moves to its own delete state. Pages already in Delete or
                             ' DeleteEntry keep their flag, but are still reset below.
-                            Case CEnumDefine.EEditFlag.None, CEnumDefine.EEditFlag.SpoooledDelete
+                            Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
                                 '無効→削除予定
-                                .EditFlag = CEnumDefine.EEditFlag.Delete
-                            Case CEnumDefine.EEditFlag.NewEntry
+                                .EditFlag = CEnumDefine.EEditFlag.Deleted
+                            Case CEnumDefine.EEditFlag.Appended
                                 '新規→削除
-                                .EditFlag = CEnumDefine.EEditFlag.DeleteEntry
-                            Case CEnumDefine.EEditFlag.SpooledNewEntry, CEnumDefine.EEditFlag.SpooledEdited
+                                .EditFlag = CEnumDefine.EEditFlag.NotRegistered
+                            Case CEnumDefine.EEditFlag.OnError, CEnumDefine.EEditFlag.OnErrorDuplicate
                                 '有効→削除
-                                .EditFlag = CEnumDefine.EEditFlag.DeleteEntry
+                                .EditFlag = CEnumDefine.EEditFlag.NotRegistered
                         End Select
 
                         'データの初期化
@@ -474,10 +474,10 @@ Namespace GUI.MdiChild.AddressSetting
                     ' 名前が変わったら状態により遷移
                     Select Case nowEditFlag
                         ' Other states keep the current flag when the name changes.
-                        Case CEnumDefine.EEditFlag.DeleteEntry
-                            EditObject.EditFlag = CEnumDefine.EEditFlag.NewEntry  '削除→新規
-                        Case CEnumDefine.EEditFlag.SpoooledDelete
-                            EditObject.EditFlag = CEnumDefine.EEditFlag.None
+                        Case CEnumDefine.EEditFlag.NotRegistered
+                            EditObject.EditFlag = CEnumDefine.EEditFlag.Appended  '削除→新規
+                        Case CEnumDefine.EEditFlag.Registered
+                            EditObject.EditFlag = CEnumDefine.EEditFlag.Modified
                     End Select
                 End If
 

@@ -91,14 +91,14 @@ Public Class MfpPrefixSuffixSetting
             Dim prefixFlag As EEditFlag = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(intIndex).EditFlag
             Dim suffixFlag As EEditFlag = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(intIndex).EditFlag
 
-            If prefixFlag = EEditFlag.EDIT_EMPTY And suffixFlag = EEditFlag.EDIT_EMPTY Then
-                Return EEditFlag.EDIT_EMPTY
+            If prefixFlag = EEditFlag.NotRegistered And suffixFlag = EEditFlag.NotRegistered Then
+                Return EEditFlag.NotRegistered
             End If
-            If prefixFlag = EEditFlag.EDIT_NONE And suffixFlag = EEditFlag.EDIT_EMPTY Then
-                Return EEditFlag.EDIT_NONE
+            If prefixFlag = EEditFlag.Registered And suffixFlag = EEditFlag.NotRegistered Then
+                Return EEditFlag.Registered
             End If
-            If prefixFlag = EEditFlag.EDIT_EMPTY And suffixFlag = EEditFlag.EDIT_NONE Then
-                Return EEditFlag.EDIT_NONE
+            If prefixFlag = EEditFlag.NotRegistered And suffixFlag = EEditFlag.Registered Then
+                Return EEditFlag.Registered
             End If
             Return prefixFlag
         End Get
@@ -123,10 +123,10 @@ Public Class MfpPrefixSuffixSetting
             prefixFlag = objScan.PrefixSettingList(intIndex).EditFlag
             suffixFlag = objScan.SuffixSettingList(intIndex).EditFlag
 
-            If prefixFlag = EEditFlag.EDIT_EMPTY And suffixFlag = EEditFlag.EDIT_EMPTY Then
-                Return EEditFlag.EDIT_EMPTY
+            If prefixFlag = EEditFlag.NotRegistered And suffixFlag = EEditFlag.NotRegistered Then
+                Return EEditFlag.NotRegistered
             Else
-                Return EEditFlag.EDIT_NONE
+                Return EEditFlag.Registered
             End If
         End Get
     End Property
@@ -186,13 +186,13 @@ Public Class MfpPrefixSuffixSetting
         Dim IndexNo As Integer = IMAGE_INDEX_NO_ENTRY
 
         Select Case flag
-            Case EEditFlag.EDIT_EMPTY
+            Case EEditFlag.NotRegistered
                 IndexNo = IMAGE_INDEX_NO_ENTRY
-            Case EEditFlag.EDIT_DELETE
+            Case EEditFlag.Deleted
                 IndexNo = IMAGE_INDEX_DELETE
             ' INVALID shares the no-entry icon with EMPTY. Every flag not listed shows the
             ' registered icon.
-            Case EEditFlag.EDIT_INVALID
+            Case EEditFlag.OnErrorDuplicate
                 IndexNo = IMAGE_INDEX_NO_ENTRY
             Case Else
                 IndexNo = IMAGE_INDEX_REGISTED
@@ -293,7 +293,7 @@ Public Class MfpPrefixSuffixSetting
                 intIndex = lstData.SelectedItems(0).Tag
                 Select Case Me.EditFlagData(intIndex)
                     ' Entries already marked DELETE or EMPTY have nothing to clear.
-                    Case EEditFlag.EDIT_DELETE, EEditFlag.EDIT_EMPTY
+                    Case EEditFlag.Deleted, EEditFlag.NotRegistered
                         SetEnabledDeleteButton(False)
                     Case Else
                         SetEnabledDeleteButton(True)
@@ -369,12 +369,12 @@ Public Class MfpPrefixSuffixSetting
                 ' and ERROR entries revert to EMPTY. DELETE and EMPTY are left as they are, but
                 ' their texts are still cleared.
                 Select Case EditFlagData(intItemIndex)
-                    Case EEditFlag.EDIT_MODIFY, EEditFlag.EDIT_NONE
-                        EditFlagData(intItemIndex) = EEditFlag.EDIT_DELETE
-                    Case EEditFlag.EDIT_ADD
-                        EditFlagData(intItemIndex) = EEditFlag.EDIT_EMPTY
-                    Case EEditFlag.EDIT_INVALID, EEditFlag.EDIT_ERROR
-                        EditFlagData(intItemIndex) = EEditFlag.EDIT_EMPTY
+                    Case EEditFlag.Modified, EEditFlag.Registered
+                        EditFlagData(intItemIndex) = EEditFlag.Deleted
+                    Case EEditFlag.Appended
+                        EditFlagData(intItemIndex) = EEditFlag.NotRegistered
+                    Case EEditFlag.OnErrorDuplicate, EEditFlag.OnError
+                        EditFlagData(intItemIndex) = EEditFlag.NotRegistered
                 End Select
 
                 PrefixData(intItemIndex) = ""
@@ -421,11 +421,11 @@ Public Class MfpPrefixSuffixSetting
                 Else
                     ' A baseline entry becomes MODIFY and an empty slot becomes ADD.
                     Select Case objOldEditFlag
-                        Case EEditFlag.EDIT_NONE
-                            EditFlagData(intIndex) = EEditFlag.EDIT_MODIFY
-                        Case EEditFlag.EDIT_EMPTY
+                        Case EEditFlag.Registered
+                            EditFlagData(intIndex) = EEditFlag.Modified
+                        Case EEditFlag.NotRegistered
                             '入力データが入っていたら新規追加に
-                            EditFlagData(intIndex) = EEditFlag.EDIT_ADD
+                            EditFlagData(intIndex) = EEditFlag.Appended
                         Case Else
                     End Select
                 End If
@@ -462,10 +462,10 @@ Public Class MfpPrefixSuffixSetting
             objPrefixSetting = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(intIndex)
 
             ' Only the prefix flag is read here. It is not the merged EditFlagData.
-            If objPrefixSetting.EditFlag = EEditFlag.EDIT_MODIFY Or _
-               objPrefixSetting.EditFlag = EEditFlag.EDIT_INVALID Or _
-               objPrefixSetting.EditFlag = EEditFlag.EDIT_NONE Or _
-               objPrefixSetting.EditFlag = EEditFlag.EDIT_ADD Then
+            If objPrefixSetting.EditFlag = EEditFlag.Modified Or _
+               objPrefixSetting.EditFlag = EEditFlag.OnErrorDuplicate Or _
+               objPrefixSetting.EditFlag = EEditFlag.Registered Or _
+               objPrefixSetting.EditFlag = EEditFlag.Appended Then
                 Return True
             End If
 

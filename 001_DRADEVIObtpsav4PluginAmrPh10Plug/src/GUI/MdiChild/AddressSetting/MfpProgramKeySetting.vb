@@ -266,7 +266,7 @@ Namespace GUI.MdiChild.AddressSetting
                     Call GetSelectedRowStatus(objDataEmptyAll, objDataEmptyUnder, objDataExist, blnAllSelectedRowsEdited, blnEnableEditSelectedRows)
                     With SelectedObject(0)
                         ' A row marked Delete cannot be edited until something is pasted over it.
-                        If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Delete Then
+                        If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Deleted Then
                             ' 削除データの場合は、「編集」ボタンを無効にする
                             Call SetEnabledEditButton(False)
                         Else
@@ -281,7 +281,7 @@ Namespace GUI.MdiChild.AddressSetting
                             '未登録項目
                             Call SetEnabledDeleteButton(False)
                             Call SetEnabledCopyButton(False)
-                            If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Delete Then
+                            If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Deleted Then
                                 ' 削除データの場合は、「貼り付け」ボタンを無効にする
                                 Call SetEnabledPasteButton(False)
                             Else
@@ -576,20 +576,20 @@ Namespace GUI.MdiChild.AddressSetting
             ' Every other case copies the original.
             Select Case GetOriginalInfo(intIndex).EditFlag
                 '元データが未登録ならば、Defaultデータを元にする
-                Case CEnumDefine.EEditFlag.Leave
+                Case CEnumDefine.EEditFlag.NotRegistered
                     objProgramKey = objEditProgramKey.Copy
                     Utility.CProgramKey.SettingDefault(objProgramKey)
                     '状態は「未登録」に（元データが未登録なので）
-                    objProgramKey.EditFlag = CEnumDefine.EEditFlag.Leave
+                    objProgramKey.EditFlag = CEnumDefine.EEditFlag.NotRegistered
                     Return objProgramKey
                     '元データが変更ならば、ただし、編集データが削除なら、Defaultデータを元にする
-                Case CEnumDefine.EEditFlag.Modify
+                Case CEnumDefine.EEditFlag.Modified
                     Select Case objEditProgramKey.EditFlag
-                        Case CEnumDefine.EEditFlag.Delete
+                        Case CEnumDefine.EEditFlag.Deleted
                             objProgramKey = objEditProgramKey.Copy
                             Utility.CProgramKey.SettingDefault(objProgramKey)
                             ' 状態は「変更」に（元データが変更なので）
-                            objProgramKey.EditFlag = CEnumDefine.EEditFlag.Modify
+                            objProgramKey.EditFlag = CEnumDefine.EEditFlag.Modified
                             Return objProgramKey
                         Case Else
                             Return GetOriginalInfo(intIndex).Copy
@@ -662,9 +662,9 @@ Namespace GUI.MdiChild.AddressSetting
                             Else
                                 Select Case intEditFlag
                                     Case 3
-                                        .EditProgramKey.EditFlag = CEnumDefine.EEditFlag.Normal
+                                        .EditProgramKey.EditFlag = CEnumDefine.EEditFlag.Registered
                                     Case 4
-                                        .EditProgramKey.EditFlag = CEnumDefine.EEditFlag.Create
+                                        .EditProgramKey.EditFlag = CEnumDefine.EEditFlag.Appended
                                 End Select
                             End If
                             Me.GetObject(lngSelectedIndex) = .EditProgramKey
@@ -730,9 +730,9 @@ Namespace GUI.MdiChild.AddressSetting
                             Else
                                 Select Case intEditFlag
                                     Case 3
-                                        objEditProgramKey.EditFlag = CEnumDefine.EEditFlag.Normal
+                                        objEditProgramKey.EditFlag = CEnumDefine.EEditFlag.Registered
                                     Case 4
-                                        objEditProgramKey.EditFlag = CEnumDefine.EEditFlag.Create
+                                        objEditProgramKey.EditFlag = CEnumDefine.EEditFlag.Appended
                                 End Select
                             End If
 
@@ -858,16 +858,16 @@ Namespace GUI.MdiChild.AddressSetting
                     ' Registered keys become Delete and newly created keys go back to Leave. Name
                     ' and send mode are then cleared in every case.
                     Select Case .EditFlag
-                        Case CEnumDefine.EEditFlag.Normal, CEnumDefine.EEditFlag.Modify
+                        Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified
                             ' 編集フラグに存在データの削除シンボルをセット
-                            .EditFlag = CEnumDefine.EEditFlag.Delete
-                        Case CEnumDefine.EEditFlag.Create
+                            .EditFlag = CEnumDefine.EEditFlag.Deleted
+                        Case CEnumDefine.EEditFlag.Appended
                             ' 追加データを消去 
 
-                            .EditFlag = CEnumDefine.EEditFlag.Leave
+                            .EditFlag = CEnumDefine.EEditFlag.NotRegistered
                         Case 5, 6
                             '追加前のデータの削除指示は、Cancelになる
-                            .EditFlag = CEnumDefine.EEditFlag.Leave
+                            .EditFlag = CEnumDefine.EEditFlag.NotRegistered
                     End Select
                     .Name = ""
                     .SendConfiguration.AddressInfo.SendMode = "None"
@@ -972,7 +972,7 @@ Namespace GUI.MdiChild.AddressSetting
                     .Item(intSelectIndex) = cmnProgramKeyPasteCollection.Item(intPasteRows).Copy()
 
                     ' フラグの書き換え
-                    .Item(intSelectIndex).EditFlag = CEnumDefine.EEditFlag.Create
+                    .Item(intSelectIndex).EditFlag = CEnumDefine.EEditFlag.Appended
 
                     ' 短縮番号復旧
                     .Item(intSelectIndex).KeyNo = strPasteKeyNo

@@ -95,7 +95,7 @@ Partial Public Class MfpTextSetting
 
         With objContentSetting
             Select Case .EditFlag
-                Case EEditFlag.NoEntry
+                Case EEditFlag.NotRegistered
                     intImageIndex = IMAGE_INDEX_NO_ENTRY
                 Case EEditFlag.Deleted
                     intImageIndex = IMAGE_INDEX_DELETE
@@ -301,12 +301,12 @@ Partial Public Class MfpTextSetting
                 ' icon. Entries that exist only as pending additions revert to NoEntry. Deleted
                 ' and NoEntry entries keep their flag.
                 Select Case .EditFlag
-                    Case EEditFlag.Modified, EEditFlag.Exist
+                    Case EEditFlag.Modified, EEditFlag.Registered
                         .EditFlag = EEditFlag.Deleted
-                    Case EEditFlag.Added
-                        .EditFlag = EEditFlag.NoEntry
-                    Case EEditFlag.Copied, EEditFlag.Imported
-                        .EditFlag = EEditFlag.NoEntry
+                    Case EEditFlag.Appended
+                        .EditFlag = EEditFlag.NotRegistered
+                    Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
+                        .EditFlag = EEditFlag.NotRegistered
                 End Select
                 ' A removed entry never keeps the default mark.
                 .SetDefault(False)
@@ -371,10 +371,10 @@ Partial Public Class MfpTextSetting
                         ' Only Exist and NoEntry change here. Added, Modified, Copied and Imported
                         ' entries keep their flag when the text changes.
                         Select Case Original
-                            Case EEditFlag.Exist
+                            Case EEditFlag.Registered
                                 .EditFlag = EEditFlag.Modified
-                            Case EEditFlag.NoEntry
-                                .EditFlag = EEditFlag.Added
+                            Case EEditFlag.NotRegistered
+                                .EditFlag = EEditFlag.Appended
                         End Select
                     End If
 

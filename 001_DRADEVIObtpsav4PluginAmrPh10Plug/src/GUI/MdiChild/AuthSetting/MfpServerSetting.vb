@@ -8,7 +8,7 @@ Namespace GUI.MdiChild.AuthSetting
     ''' differs from it.
     ''' </summary>
     Public Class MfpServerSetting
-        Inherits GUI.MdiChild.AuthSetting.AbstractMfpView
+        Inherits DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.GUI.MdiChild.AbstractMfpView
 
         Private Const IMAGE_INDEX_REGISTED As Integer = 0
         Private Const IMAGE_INDEX_DELETE As Integer = 1

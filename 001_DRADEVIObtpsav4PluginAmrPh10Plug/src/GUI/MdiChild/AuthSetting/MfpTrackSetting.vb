@@ -346,7 +346,7 @@ Partial Public Class MfpTrackSetting
             ' into a visible eEntry.
             objTrackInfo.IsDisplayValue = False
 
-            objTrackInfo.EditFlag = CEnumDefine.EEditFlag.eUnselect
+            objTrackInfo.EditFlag = CEnumDefine.EEditFlag.NotRegistered
             With objAdd
                 ' The new row will be appended, so its index is the current row count.
                 .ListIndex = lstTrack.Items.Count
@@ -359,7 +359,7 @@ Partial Public Class MfpTrackSetting
                 .TrackBoxCount = 0
                 If (.ShowDialog() = DialogResult.OK) Then
 
-                    .EditTrackInfo.EditFlag = CEnumDefine.EEditFlag.eEntry
+                    .EditTrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended
 
                     .EditTrackInfo.IsDisplayValue = True
 
@@ -498,19 +498,19 @@ Partial Public Class MfpTrackSetting
             ' eDataError and skips the comparison with the stored data.
             If Not CTrack.Validator(m_DeviceInfo.DeviceData.Authentication.AuthSetting, m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Security, objTrackInfo, intObjectIndex, m_DeviceInfo.DeviceData.Authentication.TrackCollection, strMessage) Then
                 '有効性のチェック
-                objTrackInfo.EditFlag = CEnumDefine.EEditFlag.eDataError
+                objTrackInfo.EditFlag = CEnumDefine.EEditFlag.OnError
             Else
                 ' Rows at or past the stored count were added in this session. For example, with 5
                 ' stored accounts, index 5 is always a new entry whatever its contents.
                 If intObjectIndex + 1 > Me.GetOriginalCollection.Count Then
                     '新規の場合、無条件で「追加」
-                    objTrackInfo.EditFlag = CEnumDefine.EEditFlag.eEntry
+                    objTrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended
 
                 ElseIf objTrackInfo.Equals(Me.GetOriginalInfo(intObjectIndex)) Then
                     '値の変更が無かったため、「変化無し」
-                    objTrackInfo.EditFlag = CEnumDefine.EEditFlag.eExist
+                    objTrackInfo.EditFlag = CEnumDefine.EEditFlag.Registered
                 Else
-                    objTrackInfo.EditFlag = CEnumDefine.EEditFlag.eEdit
+                    objTrackInfo.EditFlag = CEnumDefine.EEditFlag.Modified
                 End If
 
             End If
@@ -600,7 +600,7 @@ Partial Public Class MfpTrackSetting
             If Me(intIndex).IsError Then
                 objOriginalTrackInfo = New CTrackInfo
                 objOriginalTrackInfo.SetDefault()
-            ElseIf Me(intIndex).EditFlag = CEnumDefine.EEditFlag.eEntry Then
+            ElseIf Me(intIndex).EditFlag = CEnumDefine.EEditFlag.Appended Then
                 objOriginalTrackInfo = New CTrackInfo
                 objOriginalTrackInfo.SetDefault()
             Else
@@ -620,12 +620,12 @@ Partial Public Class MfpTrackSetting
                 ' which always stays eEntry.
                 If intIndex + 1 > Me.GetOriginalCollection.Count Then
                     '新規の場合、無条件で「追加」
-                    .EditTrackInfo.EditFlag = CEnumDefine.EEditFlag.eEntry
+                    .EditTrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended
                 ElseIf .EditTrackInfo.Equals(Me.GetOriginalInfo(intIndex)) Then
                     '値の変更が無かったため、「変化無し」
-                    .EditTrackInfo.EditFlag = CEnumDefine.EEditFlag.eExist
+                    .EditTrackInfo.EditFlag = CEnumDefine.EEditFlag.Registered
                 Else
-                    .EditTrackInfo.EditFlag = CEnumDefine.EEditFlag.eEdit
+                    .EditTrackInfo.EditFlag = CEnumDefine.EEditFlag.Modified
 
                 End If
                 ' The edited copy replaces the collection entry. The dialog never changed the
@@ -730,7 +730,7 @@ Partial Public Class MfpTrackSetting
 
                     Else
 
-                        .EditFlag = CEnumDefine.EEditFlag.eDelete
+                        .EditFlag = CEnumDefine.EEditFlag.Deleted
 
                         'リスト上に「ID」を残すため。
 
@@ -804,7 +804,7 @@ Partial Public Class MfpTrackSetting
     '処理内容 : インデックスのオブジェクトプロパティ
     '戻り値 : なし
     '/*******************************************************************************/
-    Default Private Property [GetObject](ByVal intObjectIndex As Integer) As CTrackInfo
+    Private Property [GetObject](ByVal intObjectIndex As Integer) As CTrackInfo
         Get
             Return m_DeviceInfo.DeviceData.Authentication.TrackCollection(intObjectIndex)
         End Get
@@ -949,7 +949,7 @@ Partial Public Class MfpTrackSetting
         For Each lvitem In lstTrack.SelectedItems
             Select Case Me(Me.GetObjectIndex(lvitem)).EditFlag
                 ' Warning rows count as errors here too, so they also disable Copy.
-                Case CEnumDefine.EEditFlag.eDataError, CEnumDefine.EEditFlag.eWarning
+                Case CEnumDefine.EEditFlag.OnError, CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return True
 
             End Select
@@ -1471,14 +1471,14 @@ Partial Public Class MfpTrackSetting
                         ' 1-based position. For example, 4 entries plus the new one give ID "5".
                         LastDataIndex = m_DeviceInfo.DeviceData.Authentication.TrackCollection.Count
                         strTrackID = LastDataIndex.ToString
-                        objEditFlag = CEnumDefine.EEditFlag.eEntry
+                        objEditFlag = CEnumDefine.EEditFlag.Appended
                     End If
                 Else
                     '登録データ上書き
                     intColumnIndex = intRegistedIndex
                     ' An overwritten row keeps its own ID, and the pasted item takes it over.
                     strTrackID = .Item(intColumnIndex).TrackSetting.TrackID
-                    objEditFlag = CEnumDefine.EEditFlag.eEdit
+                    objEditFlag = CEnumDefine.EEditFlag.Modified
                     .Item(intColumnIndex) = objCopyDataCollection(intPasteIndex).Copy
                 End If
 
@@ -1498,7 +1498,7 @@ Partial Public Class MfpTrackSetting
                                         m_DeviceInfo.DeviceData.Authentication.TrackCollection, _
                                         strMessage) Then
                     'コピー貼り付けを行う場合に、無条件で設定するとエントリー枠を超えてデータが設定されます。
-                    .Item(intColumnIndex).EditFlag = CEnumDefine.EEditFlag.eDataError
+                    .Item(intColumnIndex).EditFlag = CEnumDefine.EEditFlag.OnError
                 End If
 
             End With
@@ -1622,15 +1622,15 @@ Partial Public Class MfpTrackSetting
                             ' differs. Users without an AuthNo keep their flag.
                             objUserInfo = m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(.AuthUserSetting.AuthNo).Copy
 
-                            If .EditFlag = CEnumDefine.EEditFlag.eExist Then
+                            If .EditFlag = CEnumDefine.EEditFlag.Registered Then
                                 If (objUserInfo Is Nothing = False) _
                                 AndAlso .Equals(objUserInfo) = False Then
-                                    .EditFlag = CEnumDefine.EEditFlag.eEdit
+                                    .EditFlag = CEnumDefine.EEditFlag.Modified
                                 End If
-                            ElseIf (.EditFlag = CEnumDefine.EEditFlag.eEdit) _
+                            ElseIf (.EditFlag = CEnumDefine.EEditFlag.Modified) _
                             AndAlso (objUserInfo Is Nothing = False) _
                             AndAlso .Equals(objUserInfo) Then
-                                .EditFlag = CEnumDefine.EEditFlag.eExist
+                                .EditFlag = CEnumDefine.EEditFlag.Registered
                             End If
                         End If
                     Finally

@@ -14,14 +14,14 @@ Namespace GUI.MdiChild.AuthSetting
 ''' holds the original users that edit flags are judged against.
 ''' </summary>
 Public Class MfpUserSetting
-    Inherits Auth.AbstractMfpView
+    Inherits DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.GUI.MdiChild.AbstractMfpView
 
 #Region " Constructors"
     ''' <summary>
     ''' コンストラクタ
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub New(ByVal _DeviceManagementInfo As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo, ByVal _DeviceInfo As DataObjectV41.CDevice, ByVal _ParameterInfo As GUI.Setting.Authentication.CParameterInfo)
+    Public Sub New(ByVal _DeviceManagementInfo As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo, ByVal _DeviceInfo As DataObjectV41.CDevice, ByVal _ParameterInfo As GUI.CParameterInfo)
         MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)
         '
         ' デザイナ サポートに必要です。
@@ -712,7 +712,7 @@ Public Class MfpUserSetting
         End If
     End Sub
 
-    Default Private Property GetObject(ByVal intObjectIndex As Integer) As DataObjectV41.Device.UserAuth.CUserInfo
+    Private Property GetObject(ByVal intObjectIndex As Integer) As DataObjectV41.Device.UserAuth.CUserInfo
         Get
             Return m_DeviceInfo.DeviceData.Authentication.UserCollection.Item(intObjectIndex)
         End Get

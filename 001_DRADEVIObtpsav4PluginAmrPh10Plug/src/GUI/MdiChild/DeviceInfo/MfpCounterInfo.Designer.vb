@@ -1,6 +1,6 @@
 Namespace GUI.MdiChild.DeviceInfo
 Partial Class MfpCounterInfo
-    Inherits DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.GUI.MdiChild.DeviceInfo.AbstractMfpView
+    Inherits DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.GUI.MdiChild.AbstractMfpView
 
     'Form は Dispose をオーバーライドしてコンポーネント一覧をクリーンアップします。
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

@@ -337,8 +337,8 @@ Namespace GUI.Setting.Authentication
                 End With
                 If blnTotalSetting Or blnColorSetting Or blnBwSetting Then
                     ' Only NotEdited moves to HasEdited; any other flag, such as Delete, is kept.
-                    If .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotEdited Then
-                        .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.HasEdited
+                    If .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                        .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
                 End If
             End With
@@ -368,8 +368,8 @@ Namespace GUI.Setting.Authentication
                     End If
                 End With
                 If blnTotalSetting Or blnColorSetting Or blnBwSetting Then
-                    If .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotEdited Then
-                        .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.HasEdited
+                    If .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                        .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
                 End If
             End With
@@ -418,12 +418,12 @@ Namespace GUI.Setting.Authentication
                 If .IsEntry() = False Then
                     Return
                 End If
-                If .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     Return
                 End If
                 .IsExecuteCounterClear = True
-                If .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotEdited Then
-                    .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.HasEdited
+                If .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             End With
         End Sub
@@ -435,12 +435,12 @@ Namespace GUI.Setting.Authentication
                 If .IsEntry() = False Then
                     Return
                 End If
-                If .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     Return
                 End If
                 .IsExecuteCounterClear = True
-                If .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotEdited Then
-                    .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.HasEdited
+                If .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             End With
         End Sub
