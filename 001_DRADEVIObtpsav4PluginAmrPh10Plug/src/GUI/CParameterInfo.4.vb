@@ -936,18 +936,18 @@ Namespace GUI
             UpdateAddressTree(objDevice)
 
             ' アドレス帳単体設定については、現在表示されているものがあれば表示内容を更新
-            If Not myAbstractMfpView(AbstractView.DeviceType.AddressIndivisualView) Is Nothing Then
-                CType(myAbstractMfpView(AbstractView.DeviceType.AddressIndivisualView), MdiChild.AddressSetting.MfpAddressInfo).DispData()
+            If Not myAbstractMfpView(TreeItem_AddressInfo) Is Nothing Then
+                CType(myAbstractMfpView(TreeItem_AddressInfo), MdiChild.AddressSetting.MfpAddressInfo).DispData()
             End If
 
             ' 追跡印刷を使っている場合で、表示中の場合は一覧も更新
-            If blnUpdateTrackList AndAlso Not myAbstractMfpView(AbstractView.DeviceType.AuthTrackSetting) Is Nothing Then
-                CType(myAbstractMfpView(AbstractView.DeviceType.AuthTrackSetting), MdiChild.AuthSetting.MfpTrackSetting).DispListView()
+            If blnUpdateTrackList AndAlso Not myAbstractMfpView(TreeItem_TrackSetting) Is Nothing Then
+                CType(myAbstractMfpView(TreeItem_TrackSetting), MdiChild.AuthSetting.MfpTrackSetting).DispListView()
             End If
 
             ' ユーザー設定が表示中の場合は一覧も更新
-            If blnUpdateUserList AndAlso Not myAbstractMfpView(AbstractView.DeviceType.AuthDetailUserSetting) Is Nothing Then
-                CType(myAbstractMfpView(AbstractView.DeviceType.AuthDetailUserSetting), MdiChild.AuthSetting.MfpUserSetting).DispListView()
+            If blnUpdateUserList AndAlso Not myAbstractMfpView(TreeItem_UserSetting) Is Nothing Then
+                CType(myAbstractMfpView(TreeItem_UserSetting), MdiChild.AuthSetting.MfpUserSetting).DispListView()
             End If
 
             ' 取得した設定内容をもとにツリービューを更新

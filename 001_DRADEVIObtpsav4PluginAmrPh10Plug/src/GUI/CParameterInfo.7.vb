@@ -77,14 +77,14 @@ Partial Public Class CParameterInfo
                 ' Error outranks edited, so a branch with both shows only the error mark. The
                 ' child checks above must run first, because these aggregates read the flags they
                 ' set.
-                SetNodeText(NodeType.OnError, NodeFunctionItem.AuthenticationSetting)
+                SetNodeText(NodeType.OnError, TreeItem_AuthSetting)
                 Exit Sub
             End If
             If IsAuthSettingEdited() Then
-                SetNodeText(NodeType.Edited, NodeFunctionItem.AuthenticationSetting)
+                SetNodeText(NodeType.Edited, TreeItem_AuthSetting)
                 Exit Sub
             End If
-            SetNodeText(NodeType.Normal, NodeFunctionItem.AuthenticationSetting)
+            SetNodeText(NodeType.Normal, TreeItem_AuthSetting)
 
 
         Catch ex As Exception
@@ -102,12 +102,12 @@ Partial Public Class CParameterInfo
     ''' <remarks></remarks>
     Private Function IsAuthSettingError() As Boolean
 
-        ' NodeFunctionItem members and TreeItem_ constants index the same array. Two items with
-        ' equal values would share one flag, and the array must reach index 62.
-        If myIsErrorNode(NodeFunctionItem.AuthenticationSetting) OrElse _
+        ' The TreeItem_ constants index the array. Two items with equal values would share one
+        ' flag, and the array must reach index 62.
+        If myIsErrorNode(TreeItem_AuthSetting) OrElse _
            myIsErrorNode(TreeItem_AuthModeServer) OrElse _
-           myIsErrorNode(NodeFunctionItem.TrackInfo) OrElse _
-           myIsErrorNode(NodeFunctionItem.UserInfo) OrElse _
+           myIsErrorNode(TreeItem_TrackSetting) OrElse _
+           myIsErrorNode(TreeItem_UserSetting) OrElse _
            myIsErrorNode(TreeItem_ProhibitionSetting) Then
             Return True
         End If
@@ -124,10 +124,10 @@ Partial Public Class CParameterInfo
     ''' <remarks></remarks>
     Private Function IsAuthSettingEdited() As Boolean
 
-        If myIsEditedNode(NodeFunctionItem.AuthenticationSetting) OrElse _
+        If myIsEditedNode(TreeItem_AuthSetting) OrElse _
            myIsEditedNode(TreeItem_AuthModeServer) OrElse _
-           myIsEditedNode(NodeFunctionItem.TrackInfo) OrElse _
-           myIsEditedNode(NodeFunctionItem.UserInfo) OrElse _
+           myIsEditedNode(TreeItem_TrackSetting) OrElse _
+           myIsEditedNode(TreeItem_UserSetting) OrElse _
            myIsEditedNode(TreeItem_ProhibitionSetting) Then
             Return True
         End If
@@ -147,12 +147,12 @@ Partial Public Class CParameterInfo
         ' AuthenticationSetting node afterwards from the aggregate. An error return leaves the
         ' edited flag untouched, so the two flags never both get set in one call.
         If CAuthSetting.IsError(objAuthSetting) Then
-            myIsErrorNode(NodeFunctionItem.AuthenticationSetting) = True
+            myIsErrorNode(TreeItem_AuthSetting) = True
             Exit Sub
         End If
 
         If CAuthSetting.IsEdited(objAuthSetting) Then
-            myIsEditedNode(NodeFunctionItem.AuthenticationSetting) = True
+            myIsEditedNode(TreeItem_AuthSetting) = True
             Exit Sub
         End If
 
@@ -168,14 +168,14 @@ Partial Public Class CParameterInfo
         ' Unlike CheckAuthSettingUpdate, this sets the node text along with the flag. An error
         ' wins over an edit, and at most one flag is set per call.
         If CTrack.IsError(objTrackCollection) Then
-            SetNodeText(NodeType.OnError, NodeFunctionItem.TrackInfo)
-            myIsErrorNode(NodeFunctionItem.TrackInfo) = True
+            SetNodeText(NodeType.OnError, TreeItem_TrackSetting)
+            myIsErrorNode(TreeItem_TrackSetting) = True
         Else
             If CTrack.IsEdited(objTrackCollection) Then
-                SetNodeText(NodeType.Edited, NodeFunctionItem.TrackInfo)
-                myIsEditedNode(NodeFunctionItem.TrackInfo) = True
+                SetNodeText(NodeType.Edited, TreeItem_TrackSetting)
+                myIsEditedNode(TreeItem_TrackSetting) = True
             Else
-                SetNodeText(NodeType.Normal, NodeFunctionItem.TrackInfo)
+                SetNodeText(NodeType.Normal, TreeItem_TrackSetting)
             End If
         End If
 
@@ -189,14 +189,14 @@ Partial Public Class CParameterInfo
     Private Sub CheckUserUpdate(ByVal objUserCollection As Device.UserAuth.CUserInfoCollection)
 
         If CUser.IsError(objUserCollection) Then
-            SetNodeText(NodeType.OnError, NodeFunctionItem.UserInfo)
-            myIsErrorNode(NodeFunctionItem.UserInfo) = True
+            SetNodeText(NodeType.OnError, TreeItem_UserSetting)
+            myIsErrorNode(TreeItem_UserSetting) = True
         Else
             If CUser.IsEdited(objUserCollection) Then
-                SetNodeText(NodeType.Edited, NodeFunctionItem.UserInfo)
-                myIsEditedNode(NodeFunctionItem.UserInfo) = True
+                SetNodeText(NodeType.Edited, TreeItem_UserSetting)
+                myIsEditedNode(TreeItem_UserSetting) = True
             Else
-                SetNodeText(NodeType.Normal, NodeFunctionItem.UserInfo)
+                SetNodeText(NodeType.Normal, TreeItem_UserSetting)
             End If
         End If
 
@@ -290,14 +290,14 @@ Partial Public Class CParameterInfo
 
             '宛先情報のアイコン状態更新
             If IsAddressSettingError() Then
-                SetNodeText(NodeType.OnError, NodeFunctionItem.AddressSetting)
+                SetNodeText(NodeType.OnError, TreeItem_AddressInfo)
                 Exit Sub
             End If
             If IsAddressSettingEdited() Then
-                SetNodeText(NodeType.Edited, NodeFunctionItem.AddressSetting)
+                SetNodeText(NodeType.Edited, TreeItem_AddressInfo)
                 Exit Sub
             End If
-            SetNodeText(NodeType.Normal, NodeFunctionItem.AddressSetting)
+            SetNodeText(NodeType.Normal, TreeItem_AddressInfo)
 
 
         Catch ex As Exception
@@ -315,8 +315,8 @@ Partial Public Class CParameterInfo
     ''' <remarks></remarks>
     Private Function IsAddressSettingError() As Boolean
 
-        If myIsErrorNode(NodeFunctionItem.AbbreviationInfo) OrElse _
-           myIsErrorNode(NodeFunctionItem.GroupAbbreviationInfo) OrElse _
+        If myIsErrorNode(TreeItem_AddressSetting) OrElse _
+           myIsErrorNode(TreeItem_GroupSetting) OrElse _
            myIsErrorNode(TreeItem_ProgramKeySetting) OrElse _
            myIsErrorNode(TreeItem_PageNameSetting) OrElse _
            myIsErrorNode(TreeItem_TitleSetting) OrElse _
@@ -336,8 +336,8 @@ Partial Public Class CParameterInfo
     ''' <remarks></remarks>
     Private Function IsAddressSettingEdited() As Boolean
 
-        If myIsEditedNode(NodeFunctionItem.AbbreviationInfo) OrElse _
-           myIsEditedNode(NodeFunctionItem.GroupAbbreviationInfo) OrElse _
+        If myIsEditedNode(TreeItem_AddressSetting) OrElse _
+           myIsEditedNode(TreeItem_GroupSetting) OrElse _
            myIsEditedNode(TreeItem_ProgramKeySetting) OrElse _
            myIsEditedNode(TreeItem_PageNameSetting) OrElse _
            myIsEditedNode(TreeItem_TitleSetting) OrElse _
@@ -393,7 +393,7 @@ Partial Public Class CParameterInfo
     ''' <remarks></remarks>
     Private Sub CheckAbbrUpdate(ByVal objAbbrCollection As Device.Address.CAbbrCollection)
 
-        Dim intFunctionItem As Integer = NodeFunctionItem.AbbreviationInfo
+        Dim intFunctionItem As Integer = TreeItem_AddressSetting
 
         If CAbbr.IsError(objAbbrCollection) Then
             SetNodeText(NodeType.OnError, intFunctionItem)
@@ -416,7 +416,7 @@ Partial Public Class CParameterInfo
     ''' <remarks></remarks>
     Private Sub CheckGroupAbbrUpdate(ByVal objGroupAbbrCollection As Device.Address.CGroupAbbrCollection)
 
-        Dim intFunctionItem As Integer = NodeFunctionItem.GroupAbbreviationInfo
+        Dim intFunctionItem As Integer = TreeItem_GroupSetting
 
         If CGroupAbbr.IsError(objGroupAbbrCollection) Then
             SetNodeText(NodeType.OnError, intFunctionItem)
@@ -798,6 +798,9 @@ Partial Public Class CParameterInfo
         End Try
 
     End Function
+
+    ''' <summary>The send group of the fax destinations (the "Fax" the other checks compare with).</summary>
+    Private Const SELECTLIST_SENDGROUP_FAX As String = "Fax"
 
     ''' <summary>
     ''' Faxが選択可能かを返す

@@ -154,7 +154,7 @@ Namespace GUI
         Public Function IsTrackTypePassword(ByVal objDeviceInfo As DRADEVIO.bt.psa.v4.DataObjectV41.CDevice) As Boolean
             ' The check below has no Try, unlike the IsSupport functions. A Nothing anywhere in
             ' the setting chain raises to the caller.
-            If objDeviceInfo.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
+            If objDeviceInfo.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
                 Return True
             Else
                 Return False
@@ -188,17 +188,17 @@ Namespace GUI
         Public Function GetAuthModeDisplayExpression(ByVal objAuthSetting As DataObjectV41.Device.UserAuth.CAuthSetting) As String
             ' Custom, Server and any unlisted mode all show as an empty string.
             Select Case objAuthSetting.SimpleAuthenticateMode
-                Case CAuthSetting.EAuthModeSimple.None
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                     Return Library.CResource.GetResource("AuthModeSimple_None", "", "")
-                Case CAuthSetting.EAuthModeSimple.TrackAccount
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                     Return Library.CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
-                Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return Library.CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
-                Case CAuthSetting.EAuthModeSimple.UserAuth
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     Return Library.CResource.GetResource("AuthModeSimple_UserAuth", "", "")
-                Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-                Case CAuthSetting.EAuthModeSimple.Custom
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
                     '2007-03-20 add................................
                     Return ""
                     '2007-03-20 add................................
@@ -211,17 +211,17 @@ Namespace GUI
             ' Server is the only mode that hides the auth server settings. Custom and unknown
             ' modes fall to Case Else and return True.
             Select Case objAuthSetting.SimpleAuthenticateMode
-                Case CAuthSetting.EAuthModeSimple.None
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                     Return True
-                Case CAuthSetting.EAuthModeSimple.TrackAccount
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                     Return True
-                Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return True
-                Case CAuthSetting.EAuthModeSimple.UserAuth
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     Return True
-                Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
-                Case CAuthSetting.EAuthModeSimple.Server
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
                     Return False
                 Case Else
                     Return True
@@ -231,18 +231,18 @@ Namespace GUI
         Public Function DoUserSetting(ByVal objAuthSetting As DataObjectV41.Device.UserAuth.CAuthSetting) As Boolean
             ' User settings apply only to UserAuth and UserAuthAndTrack.
             Select Case objAuthSetting.SimpleAuthenticateMode
-                Case CAuthSetting.EAuthModeSimple.None
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                     Return False
-                Case CAuthSetting.EAuthModeSimple.TrackAccount
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                     Return False
-                Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return False
-                Case CAuthSetting.EAuthModeSimple.UserAuth
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     Return True
-                Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
                     '2007-03-20 add................................
-                Case CAuthSetting.EAuthModeSimple.Custom
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
                     Return False
                     '2007-03-20 add................................
                 Case Else
@@ -253,18 +253,18 @@ Namespace GUI
         Public Function DoTrackSetting(ByVal objAuthSetting As DataObjectV41.Device.UserAuth.CAuthSetting) As Boolean
             ' Track settings apply only to TrackAccount, TrackPasswordOnly and UserAuthAndTrack.
             Select Case objAuthSetting.SimpleAuthenticateMode
-                Case CAuthSetting.EAuthModeSimple.None
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                     Return False
-                Case CAuthSetting.EAuthModeSimple.TrackAccount
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                     Return True
-                Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return True
-                Case CAuthSetting.EAuthModeSimple.UserAuth
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     Return False
-                Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
                     '2007-03-20 add................................
-                Case CAuthSetting.EAuthModeSimple.Custom
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
                     Return False
                     '2007-03-20 add................................
                 Case Else
@@ -276,21 +276,21 @@ Namespace GUI
             ' None, Custom and Server give False. Any mode not listed here gives True, so a new
             ' mode is shown by default.
             Select Case objAuthSetting.SimpleAuthenticateMode
-                Case CAuthSetting.EAuthModeSimple.None
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                     Return False
-                Case CAuthSetting.EAuthModeSimple.TrackAccount
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                     Return True
-                Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return True
-                Case CAuthSetting.EAuthModeSimple.UserAuth
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     Return True
-                Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
                     '2007-03-20 add................................
-                Case CAuthSetting.EAuthModeSimple.Custom
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
                     Return False
                     '2007-03-20 add................................
-                Case CAuthSetting.EAuthModeSimple.Server
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
                     Return False
                 Case Else
                     Return True
@@ -391,7 +391,7 @@ Namespace GUI
                             .GetDataCount()
                         End With
                     Case 10
-                        With CType(myAbstractMfpView(intFunctionItem), MfpProgramKeySetting)
+                        With CObj(myAbstractMfpView(intFunctionItem)) ' MfpProgramKeySetting: out of the build
                             .ReDispListView()
                             .GetDataCount()
                         End With
@@ -446,11 +446,11 @@ Namespace GUI
         Public Sub UpDateIpfilteringTree(ByVal objDeviceAdminSetting As CDeviceAdminSetting)
             ' This has no Nothing check, unlike UpdateListViewItem. Both IP filtering views must
             ' already exist when this runs.
-            With CType(myAbstractMfpView(TreeItem_IpFilterAdmission), MfpAdmissionSetting)
+            With CObj(myAbstractMfpView(TreeItem_IpFilterAdmission)) ' MfpAdmissionSetting: out of the build
                 .ResetObjectToGUI(objDeviceAdminSetting)
                 .ReviewSubItem()
             End With
-            With CType(myAbstractMfpView(TreeItem_IpFilterRejection), MfpRejectionSetting)
+            With CObj(myAbstractMfpView(TreeItem_IpFilterRejection)) ' MfpRejectionSetting: out of the build
                 .ResetObjectToGUI(objDeviceAdminSetting)
                 .ReviewSubItem()
             End With
@@ -472,7 +472,7 @@ Namespace GUI
                             Return .NtlmInfo.NtlmDomain
                         Case Common.CEnumDefine.AuthServerType.NdsOverTcpIp
                             Return .NtlmInfo.NtlmDomain
-                        Case Common.CEnumDefine.AuthServerType.ActiveDirectoryWebAuth
+                        Case Common.CEnumDefine.AuthServerType.Ntlmv2
                             Return .NdsInfo.NdsTree
                         Case Else
                             Return ""
@@ -511,7 +511,7 @@ Namespace GUI
                             Return myServerType(3)
                         Case Common.CEnumDefine.AuthServerType.NdsOverTcpIp
                             Return myServerType(4)
-                        Case Common.CEnumDefine.AuthServerType.ActiveDirectoryWebAuth
+                        Case Common.CEnumDefine.AuthServerType.Ntlmv2
                             Return myServerType(5)
                         Case Else
                             Return ""

@@ -182,7 +182,7 @@ Namespace MainControl
           If Me.m_Reload = False Then
             Select Case Me.m_LastError
               Case CSdkSequence.ESDKLIBERROR.USER_CANCEL _
-                , CSdkSequence.ESDKLIBERROR.USER_CANCEL_RESET
+                , CSdkSequence.ESDKLIBERROR.USER_CANCEL
                 Exit Sub
               Case Else
                 Dim msgbox As New CMessageBox(Me.m_AmrPh10Plugin.MessageBoxTitle)

@@ -383,7 +383,7 @@ Namespace Utility
 
             ' Outside the global market area, search keys from the listed set are turned into
             ' "Other" after filtering.
-            If objMyDeviceInfo.WhatIsMyMarketArea <> DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.MarketAreaType.Global Then
+            If objMyDeviceInfo.WhatIsMyMarketArea <> DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.MarketAreaType.Japan Then
                 ConvertItemData(objReturn)
             End If
 
@@ -428,7 +428,7 @@ Namespace Utility
                     If (.IsEntry Or .IsError) Then
                         ' When the new type is AllSendMethod, nothing is unlinked. Otherwise only
                         ' groups of a different send group are touched.
-                        If newGroupType <> SendGroupType.AllSendMethod Then
+                        If newGroupType <> SendGroupType.DoNotCare Then
                             If .WhatIsMySendGroup <> newGroupType Then
                                 Dim objectcount As Integer
                                 Dim foundIdx As Integer = -1
@@ -467,7 +467,7 @@ Namespace Utility
                 With objProgramKey
 
                     If (.IsEntry Or .IsError) Then
-                        If newGroupType <> SendGroupType.AllSendMethod Then
+                        If newGroupType <> SendGroupType.DoNotCare Then
                             If .WhatIsMySendGroup <> newGroupType Then
                                 ' Only program keys that send to a speed-dial entry with this
                                 ' number are deleted.
@@ -494,27 +494,27 @@ Namespace Utility
             ' gets enReturn unset, which is the enum's zero value.
             Select Case strSendMode
                 Case "Email"
-                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendGroupType.AllSendMethod
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendGroupType.DoNotCare
                 Case "Ftp"
-                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendGroupType.PCFolder
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendGroupType.Scan
                 Case "Smb"
-                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendGroupType.PCFolder
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendGroupType.Scan
                 Case "Fax"
                     Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendGroupType.Fax
                 Case "Box"
-                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendGroupType.AllSendMethod
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendGroupType.DoNotCare
                 Case "Ifax"
-                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendGroupType.AllSendMethod
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendGroupType.DoNotCare
                 Case "Abbr"
-                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendGroupType.AllSendMethod
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendGroupType.DoNotCare
                 Case "GroupAbbr"
-                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendGroupType.AllSendMethod
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendGroupType.DoNotCare
                 Case "UniversalSend"
-                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendGroupType.AllSendMethod
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendGroupType.DoNotCare
                 Case "None"
-                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendGroupType.AllSendMethod
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendGroupType.DoNotCare
                 Case "" 'for New
-                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendGroupType.AllSendMethod
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendGroupType.DoNotCare
                 Case "SipFax"
                     'nop
                 Case "IPAddressFax"

@@ -21,7 +21,7 @@ Namespace Utility
 		Public Shared Function IsUserAuthAndTrack(ByVal objAuthSetting As DataObjectV41.Device.UserAuth.CAuthSetting) As Boolean
 
 			Select Case objAuthSetting.SimpleAuthenticateMode
-				Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAndTrack
+				Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
 					Return True
 			End Select
 
@@ -216,7 +216,7 @@ Namespace Utility
 			Catch ex As Exception
 				Return
 			End Try
-			If oAuthSetting.SimpleAuthenticateMode = DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAndTrack Then
+			If oAuthSetting.SimpleAuthenticateMode = DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
 				' Divides by ten and rounds half up, since adding 0.05 keeps x.5 away from
 				' Convert.ToInt32's round-to-even. For example, 25 gives 2.55, so 3 instead of 2,
 				' and 4 gives 0.45, so 0.
@@ -251,9 +251,9 @@ Namespace Utility
 			' These modes overwrite the value whatever it was: Track and SecurityPrint get 0, and
 			' PublicUser gets the full MaxEntry.
 			Select Case oAuthSetting.SimpleAuthenticateMode
-				Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.Track, DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.SecurityPrint
+				Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount, DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
 					oAuthSetting.AuthMode.AssignedAuthUser = "0"
-				Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.PublicUser
+				Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
 					oAuthSetting.AuthMode.AssignedAuthUser = objAuthentication.AuthCapability.MaxEntry
 			End Select
 		End Sub

@@ -267,7 +267,7 @@ Public Class CGroupAbbr
             With objProgramKey
                 If (.IsEntry Or .IsError) Then
                     If (.WhatIsMySendGroup() <> objEditGroupAbbr.WhatIsMySendGroup()) Then
-                        If (.WhatIsMySendMode() = SendModeType.Group) Then
+                        If (.WhatIsMySendMode() = SendModeType.GroupAbbr) Then
                             ' Compared as integers so differing zero padding still matches. A
                             ' non-numeric number throws here, because this method has no catch.
                             If (CInt(.SendConfiguration.AddressInfo.GroupAbbrNo) = CInt(objEditGroupAbbr.GroupAbbrNo)) Then

@@ -404,7 +404,7 @@ Public Class CProgramKey
                             Select Case (objProgramKey.WhatIsMyTargetModel)
                                 Case CEnumDefine.TargetModelType.Color
                                     .Add(New CComboBoxListItem("Pdf", CResource.GetResource("ScanFaxType_Pdf")))
-                                Case CEnumDefine.TargetModelType.Mono
+                                Case CEnumDefine.TargetModelType.Monochrome
                                     .Add(New CComboBoxListItem("Tiff", CResource.GetResource("FaxIfaxType_Tiff")))
                             End Select
                         Case CEnumDefine.SendModeType.Ifax
@@ -1093,19 +1093,19 @@ Public Class CProgramKey
             .Add(New CComboBoxListItem("8K_3", CResource.GetResource("SizeCode_8K_3")))
             .Add(New CComboBoxListItem("16K_3", CResource.GetResource("SizeCode_16K_3")))
             Select Case objDeviceInfo.WhatIsMyFoolsCap()
-                Case CEnumDefine.FoolsCapType.FoolsCap215x330
+                Case CEnumDefine.FoolsCapType.Fls1
                     .Add(New CComboBoxListItem("Fls1", CResource.GetResource("SizeCode_Fls1")))
-                Case CEnumDefine.FoolsCapType.FoolsCap215x315
+                Case CEnumDefine.FoolsCapType.Fls2
                     .Add(New CComboBoxListItem("Fls2", CResource.GetResource("SizeCode_Fls2")))
-                Case CEnumDefine.FoolsCapType.FoolsCap203x330
+                Case CEnumDefine.FoolsCapType.Fls3
                     .Add(New CComboBoxListItem("Fls3", CResource.GetResource("SizeCode_Fls3")))
-                Case CEnumDefine.FoolsCapType.FoolsCap205x305
+                Case CEnumDefine.FoolsCapType.Fls4
                     .Add(New CComboBoxListItem("Fls4", CResource.GetResource("SizeCode_Fls4")))
-                Case CEnumDefine.FoolsCapType.FoolsCap210x330
+                Case CEnumDefine.FoolsCapType.Fls5
                     .Add(New CComboBoxListItem("Fls5", CResource.GetResource("SizeCode_Fls5")))
-                Case CEnumDefine.FoolsCapType.FoolsCap210x315
+                Case CEnumDefine.FoolsCapType.Fls6
                     .Add(New CComboBoxListItem("Fls6", CResource.GetResource("SizeCode_Fls6")))
-                Case CEnumDefine.FoolsCapType.NotSupport
+                Case CEnumDefine.FoolsCapType.None
                     'Do nothing
             End Select
             Select Case objDeviceInfo.WhatIsMyMarketArea()
@@ -1117,7 +1117,7 @@ Public Class CProgramKey
                     .Add(New CComboBoxListItem("In4x6", CResource.GetResource("SizeCode_In4x6")))
                     .Add(New CComboBoxListItem("In3x5", CResource.GetResource("SizeCode_In3x5")))
                     .Add(New CComboBoxListItem("In225x325", CResource.GetResource("SizeCode_In225x325")))
-                Case CEnumDefine.MarketAreaType.GeneralArea
+                Case CEnumDefine.MarketAreaType.Europe
                     .Add(New CComboBoxListItem("PostCard4x6", CResource.GetResource("SizeCode_PostCard4x6")))
                     .Add(New CComboBoxListItem("9x13", CResource.GetResource("SizeCode_9x13")))
                     .Add(New CComboBoxListItem("10x15", CResource.GetResource("SizeCode_10x15")))

@@ -144,21 +144,21 @@ Namespace GUI.Main.AuthRestore
                     '' ユーザー認証="なし"
                     Return (False)
 
-                Case CAuthSetting.EAuthModeSimple.User_IDCard
+                Case CAuthSetting.EAuthModeSimple.TrackAccount
                     '' ユーザー認証="IDカード認証のみ"
                     Return (False)
-                Case CAuthSetting.EAuthModeSimple.User_IDCard_Password
+                Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     '' ユーザー認証="IDカード認証+パスワード認証”
                     Return (False)
 
-                Case CAuthSetting.EAuthModeSimple.User
+                Case CAuthSetting.EAuthModeSimple.UserAuth
                     '' ユーザー認証="ユーザー情報による認証"
                     Return (True)
-                Case CAuthSetting.EAuthModeSimple.User_Password
+                Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     '' ユーザー認証='ユーザー情報による認証+パスワード認証"
                     Return (True)
 
-                Case CAuthSetting.EAuthModeSimple.User_FavoriteSetting
+                Case CAuthSetting.EAuthModeSimple.MiddleServer
                     '' ユーザー認証="機能ユーザー複合認証"
                     Return (False)
 
@@ -183,21 +183,21 @@ Namespace GUI.Main.AuthRestore
                     '' ユーザー認証="なし"
                     Return (False)
 
-                Case CAuthSetting.EAuthModeSimple.User_IDCard
+                Case CAuthSetting.EAuthModeSimple.TrackAccount
                     '' ユーザー認証="IDカード認証のみ"
                     Return (True)
-                Case CAuthSetting.EAuthModeSimple.User_IDCard_Password
+                Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     '' ユーザー認証="IDカード認証+パスワード認証”
                     Return (True)
 
-                Case CAuthSetting.EAuthModeSimple.User
+                Case CAuthSetting.EAuthModeSimple.UserAuth
                     '' ユーザー認証="ユーザー情報による認証"
                     Return (False)
-                Case CAuthSetting.EAuthModeSimple.User_Password
+                Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     '' ユーザー認証="ユーザー情報によるパスワード認証"
                     Return (True)
 
-                Case CAuthSetting.EAuthModeSimple.User_FavoriteSetting
+                Case CAuthSetting.EAuthModeSimple.MiddleServer
                     '' ユーザー認証="機能ユーザー複合認証"
                     Return (False)
                 Case Else

@@ -17,17 +17,17 @@ Namespace GUI.Main.AuthRestore
         Public Shared Function GetAuthModeDisplayExpression(ByVal objAuthSetting As DataObjectV41.Device.UserAuth.CAuthSetting) As String
 
             Select Case objAuthSetting.SimpleAuthenticateMode
-                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.eModeNon
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                     Return AmrPh10Resource.GetResource("AuthModeSimple_None", "", "")
-                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.eModeTrackAccount
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                     Return AmrPh10Resource.GetResource("AuthModeSimple_TrackAccount", "", "")
-                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.eModeTrackPassword
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return AmrPh10Resource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
-                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.eModeUser
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     Return AmrPh10Resource.GetResource("AuthModeSimple_UserAuth", "", "")
-                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.eModeUserAndTrack
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return AmrPh10Resource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.eModeUserCard
+                Case DataObjectV41.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
                     Return "" 'Not Implement
                 Case Else
                     Return ""

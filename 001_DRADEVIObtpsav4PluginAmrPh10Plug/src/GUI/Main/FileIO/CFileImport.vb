@@ -214,7 +214,7 @@ Public Class CFileImport
             End If
             ' Files saved with this authentication mode are always rejected as an option conflict,
             ' whatever the current device has.
-            If _ImportDevice.DeviceDataB02.Authentication.AuthSetting.AuthenticateMode = DataObjectV41.Device.UserAuth.CAuthSetting.EAuthMode.ONRegistEnhancedExternalServerAuth Then
+            If _ImportDevice.DeviceDataB02.Authentication.AuthSetting.AuthenticateMode = DataObjectV41.Device.UserAuth.CAuthSetting.EAuthMode.MiddleServer Then
                 bCheck = False
                 bOptionConflict = True
             End If

@@ -980,10 +980,8 @@ Namespace GUI.MdiChild.AddressSetting
                     .Item(intSelectIndex).SendConfiguration.AddressInfo.SmimeSetting.AddressNo = strPasteKeyNo
 
 
-                    ' The + is evaluated before =, so the send mode is compared with fax2nd + fax
-                    ' combined. The line is changed only when the device supports fax2nd.
-                    If .Item(intSelectIndex).WhatIsMySendMode = CEnumDefine.SendModeType.fax2nd + _
-                        CEnumDefine.SendModeType.fax _
+                    ' The line is changed only for a fax entry on a device that supports fax2nd.
+                    If .Item(intSelectIndex).WhatIsMySendMode = CEnumDefine.SendModeType.Fax _
                         AndAlso m_ParameterInfo.IsSupportFax2nd(m_DeviceInfo, "") _
                         AndAlso (m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.MultiLinesSetting.LineSetting.Line2Setting.Equals("ReceiveOnly")) _
                         AndAlso (.Item(intSelectIndex).FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line2")) Then

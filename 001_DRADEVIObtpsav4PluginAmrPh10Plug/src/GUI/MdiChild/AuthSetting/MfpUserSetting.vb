@@ -316,7 +316,7 @@ Public Class MfpUserSetting
                 .UserBoxCount = 0
 
                 If .ShowDialog = DialogResult.OK Then
-                    .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Add
+                    .EditUserInfo.EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
                     .EditUserInfo.IsDisplayValue = True
                     ' After the add, the row selected is the entry count minus one. For example, 5
                     ' entries select row 4.
@@ -451,13 +451,13 @@ Public Class MfpUserSetting
             If Not Utility.CUser.Validator(objUser, m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Security, m_DeviceInfo.DeviceData.Authentication.AuthSetting, intListIndex, Me.m_DeviceInfo.DeviceData.Authentication.UserCollection, m_DeviceInfo.DeviceData.Authentication.TrackCollection, Utility.CUser.IsVisibleTrackSetting(Me.m_DeviceInfo), EditUser, m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting) Then
                 ' A user that fails validation is flagged Error_NoDevice, whether it was added or
                 ' edited.
-                objUser.EditFlag = CEnumDefine.EEditFlag.Error_NoDevice
+                objUser.EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
             ElseIf intListIndex + 1 > GetOriginalCollection.Count Then
-                objUser.EditFlag = CEnumDefine.EEditFlag.Add
+                objUser.EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
             ElseIf objUser.Equals(Me.GetOriginalInfo(intListIndex)) Then
-                objUser.EditFlag = CEnumDefine.EEditFlag.None
+                objUser.EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
             Else
-                objUser.EditFlag = CEnumDefine.EEditFlag.Edit
+                objUser.EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
             End If
         Next intListCount
     End Sub
@@ -558,7 +558,7 @@ Public Class MfpUserSetting
                 'エラーの場合は新規として扱う
                 OriginalInfo = New DataObjectV41.Device.UserAuth.CUserInfo
                 Call OriginalInfo.SetDefault()
-            ElseIf Me.GetObject(intObjectIndex).EditFlag = CEnumDefine.EEditFlag.Add Then
+            ElseIf Me.GetObject(intObjectIndex).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended Then
                 OriginalInfo = New DataObjectV41.Device.UserAuth.CUserInfo
                 Call OriginalInfo.SetDefault()
             Else
@@ -575,11 +575,11 @@ Public Class MfpUserSetting
 
             If .ShowDialog = DialogResult.OK Then
                 If intObjectIndex + 1 > Me.GetOriginalCollection.Count Then
-                    .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Add
+                    .EditUserInfo.EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
                 ElseIf .EditUserInfo.Equals(Me.GetOriginalInfo(intObjectIndex)) Then
-                    .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.None
+                    .EditUserInfo.EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
                 Else
-                    .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Edit
+                    .EditUserInfo.EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
                 Me.GetObject(intObjectIndex) = .EditUserInfo
                 With m_DeviceInfo.DeviceData
@@ -658,7 +658,7 @@ Public Class MfpUserSetting
                             Me.lstUser.Items.Item(intListIndex).Remove()
                         Else
                             'Edit,None
-                            .EditFlag = CEnumDefine.EEditFlag.Delete
+                            .EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
                             .AuthUserSetting.AuthNo = strAuthNo
                         End If
                     End With
@@ -802,7 +802,7 @@ Public Class MfpUserSetting
         Dim objListViewItem As Windows.Forms.ListViewItem
         For Each objListViewItem In Me.lstUser.SelectedItems
             Select Case Me.GetObject(Me.GetObjectIndex(objListViewItem)).EditFlag()
-                Case CEnumDefine.EEditFlag.Error_NoDevice, CEnumDefine.EEditFlag.ErrDeviceNameLength
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return True
             End Select
         Next
@@ -1085,7 +1085,7 @@ Public Class MfpUserSetting
         Dim intEmptyCount As Integer
         Dim strAuthNo As String
         Dim EditUser As String = ""
-        Dim EditFlag As CEnumDefine.EEditFlag
+        Dim EditFlag As DataObjectV41.Device.Common.CEnumDefine.EEditFlag
         Dim intUbound As Integer()
         'UI操作
         '貼り付けデータ取得
@@ -1140,13 +1140,13 @@ Public Class MfpUserSetting
                 ' The new user's AuthNo is the collection count after the add. For example, 7
                 ' users become 8 and the pasted user gets "8".
                 strAuthNo = (CInt(Me.m_DeviceInfo.DeviceData.Authentication.UserCollection.Count)).ToString
-                EditFlag = CEnumDefine.EEditFlag.Add
+                EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
             Else
                 ' Pasting over an existing row keeps that row's AuthNo and replaces the rest of
                 ' the user with the clipboard copy.
                 intLastItemCount = intSetIndex
                 strAuthNo = m_DeviceInfo.DeviceData.Authentication.UserCollection.Item(intLastItemCount).AuthUserSetting.AuthNo
-                EditFlag = CEnumDefine.EEditFlag.Edit
+                EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                 m_DeviceInfo.DeviceData.Authentication.UserCollection.Item(intLastItemCount) = objUserCollection.Item(intItemCount).Copy
 
             End If
@@ -1159,7 +1159,7 @@ Public Class MfpUserSetting
             End With
             '情報量チェック
             If Not Utility.CUser.Validator(m_DeviceInfo.DeviceData.Authentication.UserCollection.Item(intLastItemCount), m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Security, m_DeviceInfo.DeviceData.Authentication.AuthSetting, intLastItemCount, Me.m_DeviceInfo.DeviceData.Authentication.UserCollection, m_DeviceInfo.DeviceData.Authentication.TrackCollection, Utility.CUser.IsVisibleTrackSetting(Me.m_DeviceInfo), EditUser, m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting) Then
-                m_DeviceInfo.DeviceData.Authentication.UserCollection.Item(intLastItemCount).EditFlag = CEnumDefine.EEditFlag.Error_NoDevice
+                m_DeviceInfo.DeviceData.Authentication.UserCollection.Item(intLastItemCount).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
             End If
 
             intFirstItemIndex = intSetIndex + 1
@@ -1308,7 +1308,7 @@ Public Class MfpUserSetting
                     ' Only users with an original are flagged Edit. A user added in this session
                     ' keeps its Add flag.
                     If objEditInfo IsNot Nothing AndAlso Not objEditInfo.Equals(objUser) Then
-                        objUser.EditFlag = CEnumDefine.EEditFlag.Edit
+                        objUser.EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
                     Me.GetObject(Me.GetObjectIndex(listItemNew)) = objUser
                 End If

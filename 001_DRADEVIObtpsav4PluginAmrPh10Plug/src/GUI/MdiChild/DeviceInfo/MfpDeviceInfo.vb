@@ -93,21 +93,21 @@ Namespace GUI.MdiChild.DeviceInfo
             ' normal or neutral, 1 for loading, 2 for busy, offline or error. imgStatus must keep
             ' at least three images in this order.
             Select Case currentStatus
-                Case Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.NORMAL
+                Case Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Ready
                     Return 0
-                Case Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.OTHER
+                Case Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Caution
                     Return 0
-                Case Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.TARGET_DEVICE_IS_BUSY
+                Case Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Attention
                     Return 2
-                Case Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.PRINTER_OFFLINE
+                Case Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Fatal
                     Return 2
-                Case Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.ERROR_IS_OCCURRED
+                Case Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Error1
                     Return 2
-                Case Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.UNKNOWN
+                Case Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Unknown
                     Return 0
-                Case Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.LOADING
+                Case Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.NotReady
                     Return 1
-                Case Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.CONNECTION_REFUSED
+                Case Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Error2
                     Return 0
                 ' Any status not listed, including later enum values, shows image 0 instead of
                 ' failing.
@@ -125,21 +125,21 @@ Namespace GUI.MdiChild.DeviceInfo
             ' Uses the same mapping as the printer overload, so printer and scanner rows show
             ' matching icons. Keep the two in step.
             Select Case currentStatus
-                Case Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.NORMAL
+                Case Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Ready
                     Return 0
-                Case Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.OTHER
+                Case Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Caution
                     Return 0
-                Case Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.TARGET_DEVICE_IS_BUSY
+                Case Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Attention
                     Return 2
-                Case Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.SCANNER_OFFLINE
+                Case Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Fatal
                     Return 2
-                Case Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.ERROR_IS_OCCURRED
+                Case Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Error1
                     Return 2
-                Case Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.UNKNOWN
+                Case Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Unknown
                     Return 0
-                Case Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.LOADING
+                Case Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.NotReady
                     Return 1
-                Case Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.CONNECTION_REFUSED
+                Case Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Error2
                     Return 0
                 Case Else
                     Return 0
