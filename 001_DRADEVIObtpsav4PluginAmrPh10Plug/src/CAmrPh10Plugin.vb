@@ -176,7 +176,7 @@ Public Class CAmrPh10Plugin
         ' V40, V40 to V32, V32 to V31, V31 to V30.
         Dim V40Device As v4.DataObjectV40.CDevice = v4.DataConvertV41.UnityToUnity.V34toV40.CConvertDevice.DeviceToV40(V34Device)
         V40Device.DeviceDataB02 = v4.DataConvertV41.UnityToUnity.V34toV40.CConvertDevice.DataDataToV40(V34Device.DeviceDataB02)
-        Dim V32Device As v4.DataObjectV32.CDevice = v4.DataConvertV41.UnityToUnity.V40toV32.CConvertDevice.DeviceToV32(V40Device)
+        Dim V32Device As v3.DataObjectV32.CDevice = v4.DataConvertV41.UnityToUnity.V40toV32.CConvertDevice.DeviceToV32(V40Device)
         V32Device.DeviceDataB02 = v4.DataConvertV41.UnityToUnity.V40toV32.CConvertDevice.DataDataToV32(V40Device.DeviceDataB02)
         '2010/03/04 End
 

@@ -462,17 +462,17 @@ Namespace GUI
                 ' types also give "".
                 If .IsEntry Then
                     Select Case .WhatIsMyServerType()
-                        Case Common.CEnumDefine.AuthServerType.ActiveDirectory
+                        Case DataObjectV41.Device.Common.CEnumDefine.AuthServerType.ActiveDirectory
                             Return .ActiveDirectoryInfo.ActiveDirectoryDomain
-                        Case Common.CEnumDefine.AuthServerType.LDAP
+                        Case DataObjectV41.Device.Common.CEnumDefine.AuthServerType.LDAP
                             Return .LdapServerInfo.ServerAddress
-                        Case Common.CEnumDefine.AuthServerType.Nds
+                        Case DataObjectV41.Device.Common.CEnumDefine.AuthServerType.Nds
                             Return .NdsInfo.NdsTree
-                        Case Common.CEnumDefine.AuthServerType.Ntlm
+                        Case DataObjectV41.Device.Common.CEnumDefine.AuthServerType.Ntlm
                             Return .NtlmInfo.NtlmDomain
-                        Case Common.CEnumDefine.AuthServerType.NdsOverTcpIp
+                        Case DataObjectV41.Device.Common.CEnumDefine.AuthServerType.NdsOverTcpIp
                             Return .NtlmInfo.NtlmDomain
-                        Case Common.CEnumDefine.AuthServerType.Ntlmv2
+                        Case DataObjectV41.Device.Common.CEnumDefine.AuthServerType.Ntlmv2
                             Return .NdsInfo.NdsTree
                         Case Else
                             Return ""
@@ -501,17 +501,17 @@ Namespace GUI
                     ' myServerType must keep this order (ActiveDirectory, LDAP, Nds, Ntlm,
                     ' NdsOverTcpIp, ActiveDirectoryWebAuth) and hold at least six entries.
                     Select Case .WhatIsMyServerType()
-                        Case Common.CEnumDefine.AuthServerType.ActiveDirectory
+                        Case DataObjectV41.Device.Common.CEnumDefine.AuthServerType.ActiveDirectory
                             Return myServerType(0)
-                        Case Common.CEnumDefine.AuthServerType.LDAP
+                        Case DataObjectV41.Device.Common.CEnumDefine.AuthServerType.LDAP
                             Return myServerType(1)
-                        Case Common.CEnumDefine.AuthServerType.Nds
+                        Case DataObjectV41.Device.Common.CEnumDefine.AuthServerType.Nds
                             Return myServerType(2)
-                        Case Common.CEnumDefine.AuthServerType.Ntlm
+                        Case DataObjectV41.Device.Common.CEnumDefine.AuthServerType.Ntlm
                             Return myServerType(3)
-                        Case Common.CEnumDefine.AuthServerType.NdsOverTcpIp
+                        Case DataObjectV41.Device.Common.CEnumDefine.AuthServerType.NdsOverTcpIp
                             Return myServerType(4)
-                        Case Common.CEnumDefine.AuthServerType.Ntlmv2
+                        Case DataObjectV41.Device.Common.CEnumDefine.AuthServerType.Ntlmv2
                             Return myServerType(5)
                         Case Else
                             Return ""

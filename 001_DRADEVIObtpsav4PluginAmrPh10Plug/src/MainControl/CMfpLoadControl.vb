@@ -207,6 +207,20 @@ Namespace MainControl
       End Try
     End Sub
 
+    ''' <summary>
+    ''' Reads from the local file when the device is managed from one, else from the device.
+    ''' </summary>
+    Private Function executeLoad() As Boolean
+      If Me.m_DeviceManagementInfo.IsLocalFileManagement Then
+        Me.loadLocalMfpInfoV4()
+        AddHandler OnNextLocal, AddressOf Me.m_Parent.OnNextProgress
+        RaiseEvent OnNextLocal(100)
+      Else
+        Me.loadMfpInfo()
+      End If
+      Return Me.m_LoadResult
+    End Function
+
     Private Sub loadLocalMfpInfo()
 
       Me.m_Device = CLocalFileConctol.LoadLocalFile(Me.m_DataFolderPath, Me.m_DeviceManagementInfo, Me.m_AmrPh10Plugin.CryptoKey)
@@ -245,8 +259,8 @@ Namespace MainControl
 
           ' Login and logout run only on a first load, not on a reload.
           Dim loadseq As New v4.SdkLibV41.ComSequence.CDetailInfoLoadSequence(Me.m_LogFolderPath, Me.m_DataFolderPath, Me.m_AmrPh10Plugin.CryptoKey, Not (Me.m_Reload), Not (Me.m_Reload), Me.m_Reload)
-          CType(loadseq, v4.SdkLibV41.ComSequence.CSdkSequence).DeviceManagementInfo = CType(Me.m_DeviceManagementInfo, v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo)
-          CType(loadseq, v4.SdkLibV41.ComSequence.CSdkSequence).Parent = Me.m_Parent
+          loadseq.DeviceManagementInfo = CType(Me.m_DeviceManagementInfo, v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo)
+          loadseq.Parent = Me.m_Parent
           loadseq.ExtractforLacal()
           ' The data folder path must end with a backslash, because the subfolder is appended
           ' without a separator.
@@ -450,6 +464,20 @@ Namespace MainControl
       Else
         Return Nothing
       End If
+    End Function
+
+    ''' <summary>
+    ''' Writes to the local file when the device is managed from one, else to the device.
+    ''' </summary>
+    Private Function executeWrite() As Boolean
+      If Me.m_DeviceManagementInfo.IsLocalFileManagement Then
+        Me.writeMfpToFile()
+        AddHandler OnNextLocal, AddressOf Me.m_Parent.OnNextProgress
+        RaiseEvent OnNextLocal(100)
+      Else
+        Me.writeMfpInfo()
+      End If
+      Return Me.m_LoadResult
     End Function
 
     Private Sub writeMfpToFile()

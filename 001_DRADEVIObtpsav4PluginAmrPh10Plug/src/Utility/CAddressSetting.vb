@@ -49,7 +49,7 @@ Public Class CAddressSetting
     ''' -------------------------------------------------------------------------
     Private Shared Sub AllClearAbbr(ByVal objAbbrCollection As CAbbrCollection, ByVal objAbbrOriginalCollection As CAbbrCollection)
         Dim iIndex As Integer
-        Dim objAbbr As CAbbr
+        Dim objAbbr As DataObjectV41.Device.Address.CAbbr
         iIndex = 0
         ' Entries are paired with the original collection by position, so the original must hold
         ' at least as many entries in the same order.
@@ -106,7 +106,7 @@ Public Class CAddressSetting
     ''' -------------------------------------------------------------------------
     Private Shared Sub AllClearGroupAbbr(ByVal objGroupAbbrCollection As CGroupAbbrCollection, ByVal objGroupAbbrOriginalCollection As CGroupAbbrCollection)
         Dim iIndex As Integer
-        Dim objGroupAbbr As CGroupAbbr
+        Dim objGroupAbbr As DataObjectV41.Device.Address.CGroupAbbr
 
         iIndex = 0
         ' Same positional pairing as the address book: the original group collection must match
@@ -155,7 +155,7 @@ Public Class CAddressSetting
     ''' -------------------------------------------------------------------------
     Private Shared Sub AllClearProgramKey(ByVal objProgramKeyCollection As CProgramKeyCollection, ByVal objProgramKeyOriginalCollection As CProgramKeyCollection)
         Dim iIndex As Integer
-        Dim objProgramKey As CProgramKey
+        Dim objProgramKey As DataObjectV41.Device.Address.CProgramKey
 
         iIndex = 0
 

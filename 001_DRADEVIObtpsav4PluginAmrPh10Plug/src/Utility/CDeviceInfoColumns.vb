@@ -44,6 +44,8 @@ Namespace Utility
     End Class
 
     Public Class CDeviceCounterInfo
+        Inherits CDeviceBasicInfo
+
         Public Shared Function CreateListColumns() As CListColumnCollection
             Return CDeviceBasicInfo.CreateNameValueColumns("ListColumn_Value")
         End Function

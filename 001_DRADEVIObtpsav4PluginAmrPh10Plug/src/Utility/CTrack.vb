@@ -40,7 +40,7 @@ Namespace Utility
         ''' the first failure is reported. On failure the entry's EditFlag is set to ERROR or
         ''' DUPLICATE; on success it is left unchanged and strErrorResource stays empty.
         ''' </summary>
-        Public Shared Function Validator(ByVal objAuthSetting As CAuthSetting, ByVal objSecurity As CSecurity, ByRef objTrackInfo As CTrackInfo, ByVal intListIndex As Integer, ByVal objTrackCollection As CTrackInfoCollection, ByRef strErrorResource As String) As Boolean
+        Public Shared Function Validator(ByVal objAuthSetting As DataObjectV41.Device.UserAuth.CAuthSetting, ByVal objSecurity As CSecurity, ByRef objTrackInfo As CTrackInfo, ByVal intListIndex As Integer, ByVal objTrackCollection As CTrackInfoCollection, ByRef strErrorResource As String) As Boolean
             strErrorResource = ""
 
             '入力されたTrack情報項目チェック
@@ -86,7 +86,7 @@ Namespace Utility
         ''' <param name="objSecurity"></param>
         ''' <param name="objTrackCollection"></param>
         ''' <remarks></remarks>
-        Public Shared Sub ImportDataValidator(ByVal objAuthSetting As CAuthSetting, ByVal objSecurity As CSecurity, ByVal objTrackCollection As CTrackInfoCollection)
+        Public Shared Sub ImportDataValidator(ByVal objAuthSetting As DataObjectV41.Device.UserAuth.CAuthSetting, ByVal objSecurity As CSecurity, ByVal objTrackCollection As CTrackInfoCollection)
             Dim strErrorResource As String = ""
             Dim intIndex As Integer = 0
 
@@ -112,7 +112,7 @@ Namespace Utility
         ''' <param name="objSecurity"></param>
         ''' <param name="objTrackCollection"></param>
         ''' <remarks></remarks>
-        Public Shared Sub AllValidator(ByVal objAuthSetting As CAuthSetting, ByVal objSecurity As CSecurity, ByVal objTrackCollection As CTrackInfoCollection, ByVal objOriginalTrackCollection As CTrackInfoCollection)
+        Public Shared Sub AllValidator(ByVal objAuthSetting As DataObjectV41.Device.UserAuth.CAuthSetting, ByVal objSecurity As CSecurity, ByVal objTrackCollection As CTrackInfoCollection, ByVal objOriginalTrackCollection As CTrackInfoCollection)
             Dim strErrorResource As String = ""
             Dim intIndex As Integer = 0
 

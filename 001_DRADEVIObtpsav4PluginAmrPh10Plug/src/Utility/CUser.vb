@@ -75,7 +75,7 @@ Public Class CUser
     ''' </summary>
     Public Shared Function Validator(ByRef objUserInfo As CUserInfo, _
                                      ByVal objSecurity As CSecurity, _
-                                     ByVal objAuthSetting As CAuthSetting, _
+                                     ByVal objAuthSetting As DataObjectV41.Device.UserAuth.CAuthSetting, _
                                      ByVal intListIndex As Integer, _
                                      ByVal objUserCollection As CUserInfoCollection, _
                                      ByVal objTrackCollection As CTrackInfoCollection, _
@@ -291,7 +291,7 @@ Public Class CUser
     ''' </summary>
     Public Shared Sub ImportDataValidator(ByVal objUserCollection As CUserInfoCollection, _
                                           ByVal objSecurity As CSecurity, _
-                                          ByVal objAuthSetting As CAuthSetting, _
+                                          ByVal objAuthSetting As DataObjectV41.Device.UserAuth.CAuthSetting, _
                                           ByVal objTrackCollection As CTrackInfoCollection, _
                                           ByVal blnDoTrackSetting As Boolean, _
                                           ByVal objDeviceInfo As CAuthDeviceSetting)
@@ -318,7 +318,7 @@ Public Class CUser
     ''' </summary>
     Public Shared Sub AllValidator(ByVal objUserCollection As CUserInfoCollection, _
                                    ByVal objSecurity As CSecurity, _
-                                   ByVal objAuthSetting As CAuthSetting, _
+                                   ByVal objAuthSetting As DataObjectV41.Device.UserAuth.CAuthSetting, _
                                    ByVal objTrackCollection As CTrackInfoCollection, _
                                    ByVal blnDoTrackSetting As Boolean, _
                                    ByVal objDeviceInfo As CAuthDeviceSetting)
@@ -338,7 +338,7 @@ Public Class CUser
 
     End Sub
 
-    Public Shared Sub AllValidator(ByVal objAuthSetting As CAuthSetting, _
+    Public Shared Sub AllValidator(ByVal objAuthSetting As DataObjectV41.Device.UserAuth.CAuthSetting, _
                                    ByVal objSecurity As CSecurity, _
                                    ByVal objTrackCollection As CTrackInfoCollection, _
                                    ByVal blnDoTrackSetting As Boolean, _
@@ -391,7 +391,7 @@ Public Class CUser
     Public Shared Function IsDuplicate(ByVal objUserInfo As CUserInfo, _
                                        ByVal intListIndex As Integer, _
                                        ByVal objUserDataCollection As CUserInfoCollection, _
-                                       ByVal objAuthSetting As CAuthSetting) As Boolean
+                                       ByVal objAuthSetting As DataObjectV41.Device.UserAuth.CAuthSetting) As Boolean
 
         'Serverの場合は重複判定しない
         If objAuthSetting.AuthMode.AuthType = "Server" Then
@@ -975,7 +975,7 @@ Public Class CUser
     Public Shared Function IsDuplicate_IcCard(ByVal objUserInfo As CUserInfo, _
                                        ByVal intListIndex As Integer, _
                                        ByVal objUserDataCollection As CUserInfoCollection, _
-                                       ByVal objAuthSetting As CAuthSetting) As Boolean
+                                       ByVal objAuthSetting As DataObjectV41.Device.UserAuth.CAuthSetting) As Boolean
 
         Dim blnReturn As Boolean = False
 

@@ -24,6 +24,19 @@ Namespace GUI.UserComponent
             container.Add(Me)
         End Sub
 
+        ''' <summary>The note shown beside the input (set by the designer).</summary>
+        Public Property SupplementText() As String = ""
+
+        ''' <summary>True when the text is shown but cannot be changed.</summary>
+        Public Property TextReadOnly() As Boolean
+            Get
+                Return Me.ReadOnly
+            End Get
+            Set(ByVal value As Boolean)
+                Me.ReadOnly = value
+            End Set
+        End Property
+
         ''' <summary>
         ''' Sets the input from its definition; a necessary item shows the necessary mark beside its
         ''' title label.

@@ -103,11 +103,11 @@ Partial Public Class MfpTrackSetting
     Private Function GetItemData(ByVal objTrackInfo As CTrackInfo, ByVal intItemNo As Integer) As String
         With objTrackInfo
             Select Case intItemNo
-                Case CTrack.eTrackListColumn.EditStatus
+                Case CTrack.SUBITEM_EDIT_MODE
 
                     Return m_ParameterInfo.GetStatusMessage(.EditFlag)
 
-                Case CTrack.eTrackListColumn.TrackInfo
+                Case CTrack.SUBITEM_NAME
 
                     ' Password-type devices show TrackInfo in this column. Others show the account
                     ' name.
@@ -121,41 +121,41 @@ Partial Public Class MfpTrackSetting
 
                     End If
 
-                Case CTrack.eTrackListColumn.PrintEnabled
+                Case CTrack.SUBITEM_PRINT_ENABLED
 
                     Return m_ParameterInfo.GetTrackPrintEnabled(.TrackSetting)
 
-                Case CTrack.eTrackListColumn.ColorEnabled
+                Case CTrack.SUBITEM_ENABLED_COLOR_PRINT
 
                     Return m_ParameterInfo.GetFunctionEnabled(.TrackSetting.ColorPrint.IsPrint)
 
-                Case CTrack.eTrackListColumn.BwEnabled
+                Case CTrack.SUBITEM_ENABLED_BW_PRINT
 
                     Return m_ParameterInfo.GetFunctionEnabled(.TrackSetting.BwPrint.IsPrint)
 
-                Case CTrack.eTrackListColumn.ColorSendEnabled
+                Case CTrack.SUBITEM_ENABLED_BW_SEND
 
                     Return m_ParameterInfo.GetFunctionEnabled(.TrackSetting.ColorSend.IsSend)
 
-                Case CTrack.eTrackListColumn.TotalCounter
+                Case CTrack.SUBITEM_TOTAL_LIMIT
 
-                    Return m_ParameterInfo.GetCounterLimit(.TrackSetting.TotalPrint.IsLimitOn, .TrackSetting.TotalPrint.Limit, .TrackCounter.TotalCounter)
+                    Return m_ParameterInfo.GetCounterLimit(.TrackSetting.TotalPrint.IsLimitOn, .TrackSetting.TotalPrint.Limit, .TrackCounter.TotalCounter(False))
 
-                Case CTrack.eTrackListColumn.ColorCounter
+                Case CTrack.SUBITEM_COLOR_LIMIT_MANAGE
 
                     ' Colour and black-and-white counters depend on the device's user-and-track
                     ' setting.
                     Return m_ParameterInfo.GetCounterLimit(.TrackSetting.ColorPrint.IsLimitOn, .TrackSetting.ColorPrint.Limit, .TrackCounter.ColorCounter(m_DeviceInfo.DeviceData.Authentication.AuthSetting.UserAndTrack))
 
-                Case CTrack.eTrackListColumn.BwCounter
+                Case CTrack.SUBITEM_BW_LIMIT_MANAGE
 
                     Return m_ParameterInfo.GetCounterLimit(.TrackSetting.BwPrint.IsLimitOn, .TrackSetting.BwPrint.Limit, .TrackCounter.BwCounter(m_DeviceInfo.DeviceData.Authentication.AuthSetting.UserAndTrack))
 
-                Case CTrack.eTrackListColumn.TrackPassword
+                Case CTrack.SUBITEM_PASSWORD
 
                     Return .TrackSetting.TrackPassword
 
-                Case CTrack.eTrackListColumn.BoxLimit
+                Case CTrack.SUBITEM_BOX_LIMIT_MANAGE
                     Return m_ParameterInfo.GetBoxLimit(.TrackSetting.BoxNumberLimit.IsLimitOn, .TrackSetting.BoxNumberLimit.Limit)
             End Select
 
@@ -185,7 +185,7 @@ Partial Public Class MfpTrackSetting
             For Each objListViewInfo As CTrackInfo In m_DeviceInfo.DeviceData.Authentication.TrackCollection
 
                 If IsView(objListViewInfo) Then
-                    With .Items.Add(Me.GetItemData(objListViewInfo, CTrack.eTrackListColumn.EditStatus), UCtlIconListAuth.GetImageIndex(objListViewInfo))
+                    With .Items.Add(Me.GetItemData(objListViewInfo, CTrack.SUBITEM_EDIT_MODE), UCtlIconListAuth.GetImageIndex(objListViewInfo))
                         ' Column 0 is the item text holding the edit status, so the loop starts at
                         ' 1. Only visible columns add subitems, so subitem positions differ from
                         ' column numbers.
@@ -232,7 +232,7 @@ Partial Public Class MfpTrackSetting
                 With .SubItems
 
                     intSubItemCount = 0
-                    .Item(intSubItemCount).Text = Me.GetItemData(Me(GetObjectIndex(objListViewItem)), CTrack.eTrackListColumn.EditStatus)
+                    .Item(intSubItemCount).Text = Me.GetItemData(Me(GetObjectIndex(objListViewItem)), CTrack.SUBITEM_EDIT_MODE)
 
                     ' The subitem counter only advances on visible columns, matching the layout
                     ' built in DispListView.
@@ -804,7 +804,7 @@ Partial Public Class MfpTrackSetting
     '処理内容 : インデックスのオブジェクトプロパティ
     '戻り値 : なし
     '/*******************************************************************************/
-    Private Property [GetObject](ByVal intObjectIndex As Integer) As CTrackInfo
+    Default Friend Property [GetObject](ByVal intObjectIndex As Integer) As CTrackInfo
         Get
             Return m_DeviceInfo.DeviceData.Authentication.TrackCollection(intObjectIndex)
         End Get

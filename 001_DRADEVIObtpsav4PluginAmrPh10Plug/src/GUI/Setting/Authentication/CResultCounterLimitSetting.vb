@@ -326,7 +326,7 @@ Namespace GUI.Setting.Authentication
                     If Me.mySettingValueTotal > 0 Then
                         ' The flag and limit are passed ByRef, so changes made by SetLimitSetting
                         ' are written back to the record.
-                        blnTotalSetting = Me.SetLimitSetting(.TotalPrint.IsLimitOn, .TotalPrint.Limit, Me.mySettingValueTotal, .TotalPrint.LimitValue, objTrackInfo.TrackCounter.TotalCounter, Me.myLimitMaxTotal, blnChangeOnForcedEnd)
+                        blnTotalSetting = Me.SetLimitSetting(.TotalPrint.IsLimitOn, .TotalPrint.Limit, Me.mySettingValueTotal, .TotalPrint.LimitValue, objTrackInfo.TrackCounter.TotalCounter(False), Me.myLimitMaxTotal, blnChangeOnForcedEnd)
                     End If
                     If Me.mySettingValueColor > 0 Then
                         blnColorSetting = Me.SetLimitSetting(.ColorPrint.IsLimitOn, .ColorPrint.Limit, Me.mySettingValueColor, .ColorPrint.LimitValue, objTrackInfo.TrackCounter.ColorCounter(objColorManage), Me.myLimitMaxColor, blnChangeOnForcedEnd)

@@ -56,10 +56,10 @@ Public Class UCtlIconListAddress
             ' Edit state is checked before send mode, so a deleted entry always shows index 11
             ' whatever its send mode.
             Select Case .EditFlag
-                Case Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     ImageIndex = UCtlIconListAddress.IMAGE_INDEX_NO_ENTRY
 
-                Case Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
                     ImageIndex = UCtlIconListAddress.IMAGE_INDEX_DELETE
 
                 Case Else
@@ -113,10 +113,10 @@ Public Class UCtlIconListAddress
         'Get Edit Flag
         With objGroupAbbr
             Select Case .EditFlag
-                Case Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     ImageIndex = UCtlIconListAddress.IMAGE_INDEX_NO_ENTRY
 
-                Case Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
                     ImageIndex = UCtlIconListAddress.IMAGE_INDEX_DELETE
 
                 ' Every group that is neither unedited nor deleted shows index 8, the GroupScan
@@ -142,10 +142,10 @@ Public Class UCtlIconListAddress
         'Get Edit Flag
         With objProgramKey
             Select Case .EditFlag
-                Case Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     ImageIndex = UCtlIconListAddress.IMAGE_INDEX_NO_ENTRY
 
-                Case Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
                     ImageIndex = UCtlIconListAddress.IMAGE_INDEX_DELETE
 
                 Case Else

@@ -1,12 +1,45 @@
 Namespace GUI.Setting.Authentication.UserControl
 ''' <summary>
-''' Adds nothing beyond the designer image list, which callers reach as Friend imgAuthSetting.
+''' The designer image list of the user and track lists, and the icon of an entry by its edit state.
 ''' </summary>
 Public Class UCtlIconListAuth
 
     Public Sub New()
         InitializeComponent()
     End Sub
+
+    ''' <summary>The icons of the user and track lists.</summary>
+    Public ReadOnly Property Items() As ImageList
+        Get
+            Return imgAuthSetting
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The icon of an entry by its edit state: 0 registered or empty, 1 added, 2 changed,
+    ''' 3 deleted, 4 in error.
+    ''' </summary>
+    Public Shared Function GetImageIndex(ByVal objEditFlag As DataObjectV41.Device.Common.CEnumDefine.EEditFlag) As Integer
+        Select Case objEditFlag
+            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return 1
+            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return 2
+            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return 3
+            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return 4
+        End Select
+        Return 0
+    End Function
+
+    Public Shared Function GetImageIndex(ByVal objTrackInfo As DataObjectV41.Device.UserAuth.CTrackInfo) As Integer
+        Return GetImageIndex(objTrackInfo.EditFlag)
+    End Function
+
+    Public Shared Function GetImageIndex(ByVal objUserInfo As DataObjectV41.Device.UserAuth.CUserInfo) As Integer
+        Return GetImageIndex(objUserInfo.EditFlag)
+    End Function
 
 End Class
 End Namespace

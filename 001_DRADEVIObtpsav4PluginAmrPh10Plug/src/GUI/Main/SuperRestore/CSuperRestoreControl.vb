@@ -1,6 +1,6 @@
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 
-Namespace MainControl.SuperRestore
+Namespace GUI.Main.SuperRestore
     ''' <summary>
     ''' The step before the first load of a device whose management info asks for a super restore
     ''' (writing a saved file back to the device). Init finds and reads the saved file; Execute
