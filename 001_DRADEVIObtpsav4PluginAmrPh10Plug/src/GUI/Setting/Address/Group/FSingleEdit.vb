@@ -14,6 +14,12 @@ Namespace GUI.Setting.Address.Group
         Friend btnCancel_Acs As New Button With {.Name = "btnCancel_Acs", .Left = 276, .Top = 84, .Width = 88, .DialogResult = DialogResult.Cancel}
         Private myEditGroupAbbr As DataObjectV41.Device.Address.CGroupAbbr
 
+        ''' <summary>The address book the group's members are chosen from.</summary>
+        Public Property AbbrCollection() As DataObjectV41.Device.Address.CAbbrCollection
+
+        ''' <summary>The group as the device holds it, before this edit.</summary>
+        Public Property OriginalGroupAbbr() As DataObjectV41.Device.Address.CGroupAbbr
+
         Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV41.CDevice)
             Me.Name = "FSingleEdit"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog

@@ -16,6 +16,9 @@ Namespace GUI.Setting.Address.SpeedDial
         Friend btnCancel_Acs As New Button With {.Name = "btnCancel_Acs", .Left = 276, .Top = 84, .Width = 88, .DialogResult = DialogResult.Cancel}
         Private myEditAbbr As DataObjectV41.Device.Address.CAbbr
 
+        ''' <summary>The entry as the device holds it, before this edit.</summary>
+        Public Property OriginalAbbr() As DataObjectV41.Device.Address.CAbbr
+
         Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV41.CDevice)
             Me.Name = "FSingleEdit"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
