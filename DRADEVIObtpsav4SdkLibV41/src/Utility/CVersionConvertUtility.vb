@@ -770,7 +770,7 @@ Public Class CVersionConvertUtility
     ''' Whether the device's loading option lists the card type as usable. V4.1 data holds the
     ''' Felica, Mifare and Hid switches ("On"/"Off") only; any other type counts as not usable.
     ''' </summary>
-    Friend Shared Function IsCardEnabled(ByVal oCanCard As DataObjectV41.Device.AdminSetting.DetailInfo.Parameter.CEnableCardType, ByVal cardType As String) As Boolean
+    Public Shared Function IsCardEnabled(ByVal oCanCard As DataObjectV41.Device.AdminSetting.DetailInfo.Parameter.CEnableCardType, ByVal cardType As String) As Boolean
         Select Case cardType
             Case "Felica"
                 Return String.Equals(oCanCard.Felica, "On", StringComparison.OrdinalIgnoreCase)

@@ -644,7 +644,7 @@ Namespace GUI.Main
             ' Finally drops the reference whether or not Return runs. A type whose plugin is not
             ' installed falls through to the final Return False.
             Select Case objDeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType
-                Case CAuthDeviceSetting.AuthDataTypeEnum.IcCard, CAuthDeviceSetting.AuthDataTypeEnum.IcCardWithOption
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Felica, CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                     Dim objICCardPlugin As New CICCardPlugin
                     Try
                         If objICCardPlugin.IsInstalled = True Then
@@ -662,7 +662,7 @@ Namespace GUI.Main
                     Finally
                         objHidPlugin = Nothing
                     End Try
-                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampusCard
+                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                     Dim objFcfPlugin As New CFcfCampusCardPlugin
                     Try
                         If objFcfPlugin.IsInstalled = True Then
@@ -671,7 +671,7 @@ Namespace GUI.Main
                     Finally
                         objFcfPlugin = Nothing
                     End Try
-                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGenericCard
+                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                     Dim objFcfPlugin As New CFcfGenericCardPlugin
                     Try
                         If objFcfPlugin.IsInstalled = True Then

@@ -18,7 +18,7 @@ Namespace GUI.Main
         Friend WithEvents mnuLoadFromDevice As New ToolStripMenuItem
         Friend WithEvents mnuWriteToDevice As New ToolStripMenuItem
         Friend mnuFileImport As New ToolStripMenuItem
-        Friend WithEvents mnuFileImportFromOldDeviceFile As New ToolStripMenuItem
+        Friend WithEvents mnuFileImportFromFile As New ToolStripMenuItem
         Friend mnuFileExport As New ToolStripMenuItem
         Friend WithEvents mnuFileExportAddress As New ToolStripMenuItem
         Friend WithEvents mnuFileExportUser As New ToolStripMenuItem
@@ -35,6 +35,27 @@ Namespace GUI.Main
         Friend WithEvents mnuEditSearch As New ToolStripMenuItem
         Friend WithEvents mnuEditSetDefault As New ToolStripMenuItem
         Friend WithEvents mnuListColumnSetting As New ToolStripMenuItem
+        ' Items CMenu switches whose windows or jobs this part does not hold: never shown.
+        Friend mnuFileImportFromFileAll As New ToolStripMenuItem
+        Friend mnuFileImportFromDevice As New ToolStripMenuItem
+        Friend mnuFileImportFromOldDeviceFile As New ToolStripMenuItem
+        Friend mnuFileImportFromLDAP As New ToolStripMenuItem
+        Friend mnuFileImportFromICCardFile As New ToolStripMenuItem
+        Friend mnuFileImportFromICCardFileSerial As New ToolStripMenuItem
+        Friend mnuFileImportFromHidICCardFile As New ToolStripMenuItem
+        Friend mnuFileImportRtua As New ToolStripMenuItem
+        Friend mnuFileExportRtua As New ToolStripMenuItem
+        Friend mnuAddressSettingClear As New ToolStripMenuItem
+        Friend mnuAbbrSetting As New ToolStripMenuItem
+        Friend mnuAuthSetting As New ToolStripMenuItem
+        Friend mnuAuthModeChange As New ToolStripMenuItem
+        Friend mnuAuthCounterDivisionChange As New ToolStripMenuItem
+        Friend mnuClearCounter As New ToolStripMenuItem
+        Friend mnuClearCounterUser As New ToolStripMenuItem
+        Friend mnuClearCounterTrack As New ToolStripMenuItem
+        Friend mnuSettingLimit As New ToolStripMenuItem
+        Friend mnuSettingLimitUser As New ToolStripMenuItem
+        Friend mnuSettingLimitTrack As New ToolStripMenuItem
 
         Friend pnlLeft As New Panel With {.Name = "pnlLeft", .Dock = DockStyle.Left, .Width = 220}
         Friend lblSelectFunction_Acs As New Label With {.Name = "lblSelectFunction_Acs", .Dock = DockStyle.Top, .Height = 20}
@@ -54,6 +75,7 @@ Namespace GUI.Main
         Private m_ClipBoardDeviceManagementInfo As CDeviceManagementInfo
         Private m_ClipBoardUser As New DataObjectV41.Device.UserAuth.CUserInfoCollection
         Private m_ClipBoardTrack As New DataObjectV41.Device.UserAuth.CTrackInfoCollection
+        Private m_ClipBoardAbbr As New DataObjectV41.Device.Address.CAbbrCollection
 
         Public Property LogFolderPath() As String
         Public Property TargetDevice() As DataObjectV41.CDevice
@@ -73,7 +95,7 @@ Namespace GUI.Main
             AddMenu(mnuFile, mnuWriteToDevice, "GUI.Main.FDeviceView.MenuItem_0_1")                   ' Write to device
             mnuFile.DropDownItems.Add(New ToolStripSeparator)
             AddMenu(mnuFile, mnuFileImport, "GUI.Main.FDeviceView.MenuItem_0_3")                      ' Import
-            AddMenu(mnuFileImport, mnuFileImportFromOldDeviceFile, "GUI.Main.FDeviceView.MenuItem_0_3_3") ' From an old device
+            AddMenu(mnuFileImport, mnuFileImportFromFile, "GUI.Main.FDeviceView.MenuItem_0_3_0")       ' Address book from a backup file
             AddMenu(mnuFile, mnuFileExport, "GUI.Main.FDeviceView.MenuItem_0_4")                      ' Export
             AddMenu(mnuFileExport, mnuFileExportAddress, "GUI.Main.FDeviceView.MenuItem_0_4_0")       ' Address book
             AddMenu(mnuFileExport, mnuFileExportUser, "GUI.Main.FDeviceView.MenuItem_0_4_1")          ' Users
@@ -194,6 +216,7 @@ Namespace GUI.Main
         Private Shared Function HasView(ByVal nodeType As CAmrPh10PluginTypes.FunctionTreeNodeType) As Boolean
             Select Case nodeType
                 Case CAmrPh10PluginTypes.FunctionTreeNodeType.DeviceSystemType, _
+                     CAmrPh10PluginTypes.FunctionTreeNodeType.DeviceCounterType, _
                      CAmrPh10PluginTypes.FunctionTreeNodeType.AuthAccountType, _
                      CAmrPh10PluginTypes.FunctionTreeNodeType.AuthUserType, _
                      CAmrPh10PluginTypes.FunctionTreeNodeType.AddressRootType, _
@@ -210,6 +233,8 @@ Namespace GUI.Main
             Select Case nodeType
                 Case CAmrPh10PluginTypes.FunctionTreeNodeType.DeviceSystemType
                     Return New MdiChild.DeviceInfo.MfpDeviceInfo(info, device, m_ParameterInfo)
+                Case CAmrPh10PluginTypes.FunctionTreeNodeType.DeviceCounterType
+                    Return New MdiChild.DeviceInfo.MfpCounterInfo(info, device, m_ParameterInfo)
                 Case CAmrPh10PluginTypes.FunctionTreeNodeType.AuthAccountType
                     Return New MdiChild.AuthSetting.MfpTrackSetting(info, device, m_ParameterInfo)
                 Case CAmrPh10PluginTypes.FunctionTreeNodeType.AuthUserType
@@ -293,7 +318,7 @@ Namespace GUI.Main
 
         Private Sub WriteToDevice(ByVal sender As Object, ByVal e As EventArgs) Handles btnWrite_AcsD.Click, mnuWriteToDevice.Click
             Dim result As Boolean
-            Dim control As New CMfpWriteControl(Me.TargetDeviceManagementInfo, Me.TargetDevice, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, False, Me)
+            Dim control As New CMfpWriteControl(Me.TargetDeviceManagementInfo, Me.TargetDevice, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, False, False, Me)
             Dim device As DataObjectV41.CDevice = control.WriteDeviceSetting(result)
             If result Then
                 Me.TargetDevice = device
@@ -315,40 +340,40 @@ Namespace GUI.Main
         End Sub
 
         ''' <summary>
-        ''' Imports the speed dials (into the free numbers, from the first) or the account tracks of
-        ''' an old device through DeviceImportLib, then shows them as added.
+        ''' Imports the address book of a backup file of this device (CFileImport: the file and its
+        ''' key), then shows its entries as the edit to write.
         ''' </summary>
-        Private Sub ImportFromOldDevice(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileImportFromOldDeviceFile.Click
-            Dim access As New Controls.CDeviceAccess(Me, m_ParameterInfo)
+        Private Sub ImportFromFile(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileImportFromFile.Click
+            Dim import As New FileIO.CFileImport(Me)
             Dim device As DataObjectV41.CDevice = Me.TargetDevice
-            Dim result As String
-            If m_CurrentFunction = CAmrPh10PluginTypes.FunctionTreeNodeType.AuthAccountType Then
-                result = access.LoadTrackFromOldDevice(device)
-            Else
-                Dim intEntry, intEmpty, intError As Integer
-                Utility.CAbbr.DataCount(device.DeviceData.Address.AbbrCollection, intEntry, intEmpty, intError)
-                result = access.LoadAbbrFromOldDevice(intEmpty, intEmpty, device, 0)
-            End If
-            If result <> "" Then
+            If import.ExecuteImportAddress(device, Me.TargetDeviceManagementInfo, m_Plugin.HelpFolderPath, Now.ToString) Then
+                Me.TargetDevice = device
+                BuildFunctionTree()
+            ElseIf Not import.UserCancel Then
                 Dim msg As New CMessageBox(m_Plugin.MessageBoxTitle)
-                msg.ShowErrorMsg(result, "")
+                msg.ShowErrorMsg("Message_LoadError", "")
             End If
-            Dim view As AbstractMfpView = ActiveView()
-            If view IsNot Nothing Then CObj(view).DispListView()
-            m_ParameterInfo.UpdateTree(device)
-            SetMenuEnabled()
         End Sub
 
         ''' <summary>
-        ''' Restores the auth settings of the window's data to the device (the auth restore wizard)
-        ''' and shows what the device holds after it.
+        ''' Restores the auth settings of a backup file of this device: CFileImport reads the file
+        ''' and checks it against the device, then the auth restore wizard writes it, and the window
+        ''' shows what the device holds after it.
         ''' </summary>
         Private Sub RestoreAuthSetting(ByVal sender As Object, ByVal e As EventArgs) Handles mnuAuthRestore.Click
-            Dim control As New AuthRestore.AuthRestoreControl(Me.TargetDeviceManagementInfo, Me.TargetDevice, Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath)
+            Dim import As New FileIO.CFileImport(Me)
+            Dim device As DataObjectV41.CDevice = Nothing
+            If Not import.ExecuteImportAuthSetting(device, Me.TargetDevice, Me.TargetDeviceManagementInfo, m_Plugin.HelpFolderPath) Then
+                If Not import.UserCancel Then
+                    Dim msg As New CMessageBox(m_Plugin.MessageBoxTitle)
+                    msg.ShowErrorMsg("Message_LoadError", "")
+                End If
+                Return
+            End If
+            Dim control As New AuthRestore.AuthRestoreControl(Me.TargetDeviceManagementInfo, device, Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath, import.bDeviceConflict, import.CanUseAuthDevice)
             If Not control.Execute() Then Return
             Me.TargetDeviceManagementInfo = control.ResultManagementInfo
-            Me.TargetDevice = control.ResultDevice
-            BuildFunctionTree()
+            LoadDevice()
         End Sub
 
         Private Sub EditMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditAdd.Click, mnuEditModify.Click, mnuEditRemove.Click, mnuEditCopy.Click, mnuEditPaste.Click, mnuEditSearch.Click, mnuEditSetDefault.Click, mnuListColumnSetting.Click
@@ -405,6 +430,26 @@ Namespace GUI.Main
 
         Public Function ClipBoardCountTrack() As Integer
             Return m_ClipBoardTrack.Count
+        End Function
+
+        Public Sub ClipBoardCopyAbbr(ByVal abbrs As DataObjectV41.Device.Address.CAbbrCollection)
+            m_ClipBoardAbbr = abbrs
+            m_ClipBoardDeviceManagementInfo = Me.TargetDeviceManagementInfo
+        End Sub
+
+        Public ReadOnly Property ClipBoardPasteAbbr() As DataObjectV41.Device.Address.CAbbrCollection
+            Get
+                Return m_ClipBoardAbbr
+            End Get
+        End Property
+
+        Public Function ClipBoardCountAbbr() As Integer
+            Return m_ClipBoardAbbr.Count
+        End Function
+
+        ''' <summary>Entries on the clipboard come from an address book (this window's copy).</summary>
+        Public Function ClipBoardDeviceType() As v2.Plugin.InterfaceDefine.Transfer.CDragData.ETransferDeviceType
+            Return v2.Plugin.InterfaceDefine.Transfer.CDragData.ETransferDeviceType.ABBR
         End Function
 #End Region
 

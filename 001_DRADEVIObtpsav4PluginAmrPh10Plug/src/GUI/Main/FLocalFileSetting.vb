@@ -8,10 +8,12 @@ Namespace GUI.Main
 
         Public Enum DeviceAuthMethodType
             NoSetting
-            BiometricAuth
+            BiometricAuth101
+            BiometricAuth102
             CardAuth
             CardTypeFelica
             CardTypeHID
+            CardTypeHIDiClass
             CardTypeMifare
             CardTypeMifarePid
             CardTypeLegicPid
@@ -84,6 +86,7 @@ Namespace GUI.Main
             End Get
         End Property
     End Class
+
 
     ''' <summary>
     ''' Base of the dialogs that ask for a card type's settings: labelled text boxes and OK.

@@ -116,6 +116,32 @@ Namespace GUI.Main.AuthRestore
         '機能説明：各コントロールの初期化を行う
         '備考：なし
         '----------------------------------------------------------------------
+        ''' <summary>
+        ''' Lists what the restore writes: the authentication mode, the user and track counts when
+        ''' users or tracks are kept, and the card type of a card-authentication device.
+        ''' </summary>
+        Private Sub setListView()
+            lstRestoreData.View = View.Details
+            lstRestoreData.Columns.Clear()
+            lstRestoreData.Columns.Add(CResource.GetResource("ListColumn_CommonItemName", "", ""), 200)
+            lstRestoreData.Columns.Add(CResource.GetResource("ListColumn_CommonItemValue", "", ""), 200)
+            lstRestoreData.Items.Clear()
+            With m_AuthRestoreSetting.Device.DeviceData
+                addRow("ListColumn_AuthModeSetting", CWizardResource.GetAuthModeDisplayExpression(.Authentication.AuthSetting))
+                If DoUserSetting(.Authentication.AuthSetting) OrElse DoTrackSetting(.Authentication.AuthSetting) Then
+                    addRow("ColumnName_UserCounter", CWizardResource.GetUSerCounter(.Authentication))
+                End If
+                Dim strCardName As String = GetResourceCardTypeName(.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.CardAuthSetting.CardType)
+                If strCardName <> String.Empty Then
+                    addRow("ListColumn_EnableAuthDevice", strCardName)
+                End If
+            End With
+        End Sub
+
+        Private Sub addRow(ByVal strNameKey As String, ByVal strValue As String)
+            lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource(strNameKey, "", ""), strValue}))
+        End Sub
+
         Private Sub initControl()
             '文字列表示コントロールスタイル設定
             CFormUtility.SetControlStyle(Me, ToolTip1)

@@ -20,5 +20,6 @@ Namespace GUI.Main.AuthRestore
         Public Device As DataObjectV41.CDevice
         Public DeviceConflict As Boolean
         Public EnableAuthDevice As Boolean
+        Public CanRestoreUserAuthData As Boolean = True
     End Class
 End Namespace

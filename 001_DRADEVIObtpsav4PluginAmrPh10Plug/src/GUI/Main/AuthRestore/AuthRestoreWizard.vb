@@ -83,9 +83,9 @@ Namespace GUI.Main.AuthRestore
             Dim sequence As IComExecutable
             With Me.AuthRestoreSetting
                 If .ManagementInfo.IsLocalFileManagement Then
-                    sequence = New CAuthRestoreWriteLocal(.Device, .LogFolderPath, .DataFolderPath, .CryptoKey, .CanRestoreAuthCounter, .CanRestoreReferLicence)
+                    sequence = New CAuthRestoreWriteLocal(.Device, .LogFolderPath, .DataFolderPath, .CryptoKey, .CanRestoreAuthCounter, .CanRestoreReferLicence, .EnableAuthDevice, .CanRestoreUserAuthData)
                 Else
-                    sequence = New CAuthRestoreWriteSequence(.Device, .LogFolderPath, .DataFolderPath, .CryptoKey, .CanRestoreAuthCounter, .CanRestoreReferLicence)
+                    sequence = New CAuthRestoreWriteSequence(.Device, .LogFolderPath, .DataFolderPath, .CryptoKey, .CanRestoreAuthCounter, .CanRestoreReferLicence, .EnableAuthDevice, .CanRestoreUserAuthData)
                 End If
                 sequence.DeviceManagementInfo = .ManagementInfo
                 sequence.Parent = Me

@@ -475,47 +475,47 @@ Public Class CFileImport
                 ' Card type names are compared case-sensitively, so "mifare" falls through to the
                 ' final Else and counts as a conflict.
                 If strCardType = "FcfCampus" Then
-                    If _CurrentDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.EnableCardType.EnableFcfCampus Then
+                    If Global.DRADEVIO.bt.psa.v4.Utility.CVersionConvertUtility.IsCardEnabled(_CurrentDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.EnableCardType, "FcfCampus") Then
                     Else
                         bResult = True
                     End If
                 ElseIf strCardType = "FcfGeneral" Then
-                    If _CurrentDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.EnableCardType.EnableFcfGeneral Then
+                    If Global.DRADEVIO.bt.psa.v4.Utility.CVersionConvertUtility.IsCardEnabled(_CurrentDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.EnableCardType, "FcfGeneral") Then
                     Else
                         bResult = True
                     End If
                 ElseIf strCardType = "Felica" Then
-                    If _CurrentDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.EnableCardType.EnableFelica Then
+                    If Global.DRADEVIO.bt.psa.v4.Utility.CVersionConvertUtility.IsCardEnabled(_CurrentDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.EnableCardType, "Felica") Then
                     Else
                         bResult = True
                     End If
                 ElseIf strCardType = "Hid" Then
-                    If _CurrentDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.EnableCardType.EnableHid Then
+                    If Global.DRADEVIO.bt.psa.v4.Utility.CVersionConvertUtility.IsCardEnabled(_CurrentDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.EnableCardType, "Hid") Then
                     Else
                         bResult = True
                     End If
                 ElseIf strCardType = "LegicPid" Then
-                    If _CurrentDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.EnableCardType.EnableLegicPid Then
+                    If Global.DRADEVIO.bt.psa.v4.Utility.CVersionConvertUtility.IsCardEnabled(_CurrentDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.EnableCardType, "LegicPid") Then
                     Else
                         bResult = True
                     End If
                 ElseIf strCardType = "Mifare" Then
-                    If _CurrentDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.EnableCardType.EnableMifare Then
+                    If Global.DRADEVIO.bt.psa.v4.Utility.CVersionConvertUtility.IsCardEnabled(_CurrentDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.EnableCardType, "Mifare") Then
                     Else
                         bResult = True
                     End If
                 ElseIf strCardType = "MifarePid" Then
-                    If _CurrentDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.EnableCardType.EnableMifarePid Then
+                    If Global.DRADEVIO.bt.psa.v4.Utility.CVersionConvertUtility.IsCardEnabled(_CurrentDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.EnableCardType, "MifarePid") Then
                     Else
                         bResult = True
                     End If
                 ElseIf strCardType = "Ssfc" Then
-                    If _CurrentDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.EnableCardType.EnableSsfc Then
+                    If Global.DRADEVIO.bt.psa.v4.Utility.CVersionConvertUtility.IsCardEnabled(_CurrentDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.EnableCardType, "Ssfc") Then
                     Else
                         bResult = True
                     End If
                 ElseIf strCardType = "HidIClass" Then 'hidiclass
-                    If _CurrentDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.EnableCardType.EnableHidiClass Then
+                    If Global.DRADEVIO.bt.psa.v4.Utility.CVersionConvertUtility.IsCardEnabled(_CurrentDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.EnableCardType, "HidiClass") Then
                     Else
                         bResult = True
                     End If

@@ -154,6 +154,52 @@ Public Class UCtlEmail
     End Sub
 
     '----------------------------------------------------------------------
+    '証明書読込
+    '----------------------------------------------------------------------
+    ''' <summary>
+    ''' Reads a certificate file into the working copy of the S/MIME setting and takes the e-mail
+    ''' address from the certificate's subject (its "E=" part). A file that is no certificate, or
+    ''' one that has expired by the device's date, is refused with Error_SMime_File.
+    ''' </summary>
+    Private Sub btnSMimeLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Using dlgOpen As New OpenFileDialog
+            dlgOpen.Filter = "Certificate (*.cer;*.crt;*.der)|*.cer;*.crt;*.der|All (*.*)|*.*"
+            If dlgOpen.ShowDialog(Me) <> DialogResult.OK Then
+                Return
+            End If
+
+            Dim x509 As System.Security.Cryptography.X509Certificates.X509Certificate
+            Try
+                x509 = New System.Security.Cryptography.X509Certificates.X509Certificate(IO.File.ReadAllBytes(dlgOpen.FileName))
+                If myDevDate IsNot Nothing AndAlso myDevDate <> "" AndAlso CDate(x509.GetExpirationDateString) < CDate(myDevDate) Then
+                    myMessageBox.ShowErrorMsg("Error_SMime_File", "")
+                    Return
+                End If
+            Catch ex As Exception
+                myMessageBox.ShowErrorMsg("Error_SMime_File", "")
+                Return
+            End Try
+
+            With mySmimeSetting
+                .CertData = x509.GetRawCertData()
+                .CertSize = .CertData.Length.ToString
+                .AddressNo = myAdrNo
+                .AddressType = If(myBlnPrg, "ProgramKey", "Abbr")
+            End With
+
+            Dim strAddress As String = GetMailAddressFromCertName(x509.Subject)
+            If strAddress <> "" AndAlso Me.txtAddress.Enabled Then
+                Me.txtAddress.Text = strAddress
+            End If
+        End Using
+
+        '-------------------------------------------------------------------------------
+        '証明書の状態
+        '-------------------------------------------------------------------------------
+        dispSMimeStatus()
+    End Sub
+
+    '----------------------------------------------------------------------
     '-Disposedイベント
     '----------------------------------------------------------------------
     Private Sub UCtlEmail_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
@@ -173,6 +219,21 @@ Public Class UCtlEmail
     '-----------------------------------------------------------------------------------
     Private Sub myInit()
 
+    End Sub
+
+    ''' <summary>
+    ''' Shows whether the working copy holds a certificate; load and delete are offered only when
+    ''' the entry's S/MIME setting may be changed.
+    ''' </summary>
+    Private Sub dispSMimeStatus()
+        Dim blnExist As Boolean = mySmimeSetting.CertData IsNot Nothing AndAlso mySmimeSetting.CertData.Length > 0
+        If blnExist Then
+            Me.lblSMimeStates.Text = CResource.GetResource("EditMode_Registered", "", "")
+        Else
+            Me.lblSMimeStates.Text = CResource.GetResource("EditMode_Unregistered", "", "")
+        End If
+        Me.btnSMimeLoad_AcsD.Enabled = CanChangeSMIME
+        Me.btnSMimeDelete_AcsD.Enabled = CanChangeSMIME AndAlso blnExist
     End Sub
 
     ''' <summary>
