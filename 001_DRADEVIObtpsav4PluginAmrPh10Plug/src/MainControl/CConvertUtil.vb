@@ -83,6 +83,8 @@ Namespace MainControl
             Dim dest As New DRADEVIO.bt.psa.v4.BackupV41.MfpData.DeviceManagement.CLoadConfigCollection
 
             For i As Integer = 0 To sourceList.Count - 1
+                ' The program passes all of its functions; the backup keeps those its EFunction names.
+                If Not [Enum].IsDefined(GetType(DRADEVIO.bt.psa.v4.BackupV41.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList.Item(i).FunctionKind.ToString) Then Continue For
                 Dim loadConfig As New DRADEVIO.bt.psa.v4.BackupV41.MfpData.DeviceManagement.CLoadConfig
 
                 ' This is the same name-based mapping as for access permissions, so FunctionKind
