@@ -78,7 +78,7 @@ Public Class Plugin001Tests
 
     ''' <summary>The first load asks for the administrator password, as a user types it.</summary>
     Private Shared Sub TypePassword(ByVal dialog As Form, Optional ByVal typed As String = Password)
-        For Each name As String In {"txtPassword_No", "txtPasswordConfirm_No"}
+        For Each name As String In {"txtPassword_No", "txtPasswordConfirm_No", "txtPassword"}
             For Each box As Control In dialog.Controls.Find(name, True)
                 box.Text = typed
             Next
@@ -186,6 +186,48 @@ Public Class Plugin001Tests
         Assert.Equal({"Sales", "Support", "Accounts"}, Registered(opened.TargetDevice.DeviceData.Address.AbbrCollection))
         Assert.Equal(view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName),
                      opened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName))
+    End Sub
+
+    ''' <summary>Types the path into a file dialog (Mono's: a form whose file name is its editable combo box).</summary>
+    Private Shared Sub TypeFileName(ByVal dialog As Form, ByVal fileName As String)
+        For Each box As ComboBox In Combos(dialog)
+            If box.DropDownStyle = ComboBoxStyle.DropDown Then box.Text = fileName
+        Next
+    End Sub
+
+    Private Shared Function Combos(ByVal parent As Control) As IEnumerable(Of ComboBox)
+        Return parent.Controls.OfType(Of ComboBox)().Concat(parent.Controls.Cast(Of Control).SelectMany(Function(c) Combos(c)))
+    End Function
+
+    ''' <summary>Clicks a menu item of the window (its name is the tail of its text's resource key).</summary>
+    Private Shared Sub ClickMenu(ByVal view As FDeviceView, ByVal name As String)
+        Dim items As Func(Of ToolStripItemCollection, IEnumerable(Of ToolStripMenuItem)) = Nothing
+        items = Function(c) c.OfType(Of ToolStripMenuItem).SelectMany(Function(i) {i}.Concat(items(i.DropDownItems)))
+        Dim item As ToolStripMenuItem = Assert.Single(items(view.MainMenuStrip.Items), Function(i) i.Name = name)
+        Assert.True(item.Enabled AndAlso item.OwnerItem.Enabled, name & " is disabled")
+        item.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub AddressBookExportedToABackupFileIsImportedWithItsKeyAndRefusedWithAnother()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim backup As String = Path.Combine(m_Folder, "backup.bin")
+        view.TargetDevice.DeviceDataB02.Address.AbbrCollection(0).Name = "Imported"
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, view.TargetDeviceManagementInfo, backup, "backup-key"))
+        view.TargetDevice.DeviceDataB02.Address.AbbrCollection(0).Name = "Sales"
+        ShowFunction(view, CAmrPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+
+        Answering(Sub() ClickMenu(view, "MenuItem_0_3_0"), Sub(dialog)
+                                                                  TypeFileName(dialog, backup)
+                                                                  TypePassword(dialog, "wrong-key")
+                                                              End Sub)
+        Assert.Equal("Sales", view.TargetDevice.DeviceData.Address.AbbrCollection(0).Name)
+
+        Answering(Sub() ClickMenu(view, "MenuItem_0_3_0"), Sub(dialog)
+                                                                  TypeFileName(dialog, backup)
+                                                                  TypePassword(dialog, "backup-key")
+                                                              End Sub)
+        Assert.Equal("Imported", view.TargetDevice.DeviceData.Address.AbbrCollection(0).Name)
     End Sub
 
 End Class
