@@ -5,22 +5,6 @@ Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI
 Namespace GUI
     Partial Public Class CParameterInfo
 
-#Region "Constant for Node"
-#Region "Configuration"
-        ''' <summary>
-        ''' Item numbers start at 10 so they never overlap the fixed items 4 to 9 used directly in
-        ''' this class. The largest, 62, sets the minimum length of the flag arrays and the Function
-        ''' arrays.
-        ''' </summary>
-        Public Const TreeItem_ProgramKeySetting As Integer = 10 + 0
-        Public Const TreeItem_TitleSetting As Integer = 10 + 1
-        Public Const TreeItem_TextSetting As Integer = 10 + 2
-        Public Const TreeItem_PrefixSetting As Integer = 10 + 3
-        Public Const TreeItem_AuthModeServer As Integer = 10 + 38
-        Public Const TreeItem_PageNameSetting As Integer = 10 + 51
-        Public Const TreeItem_ProhibitionSetting As Integer = 10 + 52
-#End Region
-#End Region
 
 
 #Region "Update parameter information methods, in case of changed for Tree of devices"
@@ -311,8 +295,8 @@ Namespace GUI
         ''' </summary>
         Private Function IsAdminSettingError(ByVal enmEditFlag As Device.Common.CEnumDefine.EEditFlag) As Boolean
             Select Case enmEditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.ErrorNoCheck, _
-                    Device.Common.CEnumDefine.EEditFlag.ErrorWithCheck
+                Case Device.Common.CEnumDefine.EEditFlag.OnError, _
+                    Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return True
             End Select
             Return False
@@ -325,9 +309,9 @@ Namespace GUI
         ''' </summary>
         Private Function IsAdminSettingEdited(ByVal enmEditFlag As Device.Common.CEnumDefine.EEditFlag) As Boolean
             Select Case enmEditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.SetNo, _
-                    Device.Common.CEnumDefine.EEditFlag.SetOn, _
-                    Device.Common.CEnumDefine.EEditFlag.SetOff
+                Case Device.Common.CEnumDefine.EEditFlag.Modified, _
+                    Device.Common.CEnumDefine.EEditFlag.Modified, _
+                    Device.Common.CEnumDefine.EEditFlag.Modified
                     Return True
             End Select
             Return False

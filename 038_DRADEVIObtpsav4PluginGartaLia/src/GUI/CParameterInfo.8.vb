@@ -175,7 +175,7 @@ Namespace GUI
                     Return CResource.GetResource("AuthModeSimple_UserAuth", "", "")
                 Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-                Case CAuthSetting.EAuthModeSimple.User_Code
+                Case CAuthSetting.EAuthModeSimple.MiddleServer
                     ' User_Code and any unlisted mode have no display text and show as an empty
                     ' string.
                     Return ""
@@ -188,7 +188,7 @@ Namespace GUI
             Select Case objAuthSetting.SimpleAuthenticateMode
                 ' Only None_Code turns the server settings off; every other mode, including None
                 ' and User_Code, returns True.
-                Case CAuthSetting.EAuthModeSimple.None_Code
+                Case CAuthSetting.EAuthModeSimple.ErrorMode
                     Return False
                 Case Else
                     Return True
@@ -207,7 +207,7 @@ Namespace GUI
                     Return True
                 Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
-                Case CAuthSetting.EAuthModeSimple.User_Code
+                Case CAuthSetting.EAuthModeSimple.MiddleServer
                     Return False
                 Case Else
                     Return False
@@ -226,7 +226,7 @@ Namespace GUI
                     Return False
                 Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
-                Case CAuthSetting.EAuthModeSimple.User_Code
+                Case CAuthSetting.EAuthModeSimple.MiddleServer
                     Return False
                 Case Else
                     Return False
@@ -250,9 +250,9 @@ Namespace GUI
                     Return True
                 Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
-                Case CAuthSetting.EAuthModeSimple.User_Code
+                Case CAuthSetting.EAuthModeSimple.MiddleServer
                     Return False
-                Case CAuthSetting.EAuthModeSimple.None_Code
+                Case CAuthSetting.EAuthModeSimple.ErrorMode
                     Return False
                 Case Else
                     Return True
@@ -361,7 +361,7 @@ Namespace GUI
                         .GetDataCount()
                     End With
                 Case 10
-                    With CType(myAbstractMfpView(intFunctionItem), MfpProgramKeySetting)
+                    With CObj(myAbstractMfpView(intFunctionItem)) ' MfpProgramKeySetting: out of the build
                         .ReDispListView()
                         .GetDataCount()
                     End With
@@ -422,11 +422,11 @@ Namespace GUI
 
             ' There is no Nothing check here. Both IP filtering views must already exist, or the
             ' With block throws.
-            With CType(myAbstractMfpView(TreeItem_IpFilterAdmission), MdiChild.AdminSetting.Network.IPFiltering.MfpAdmissionSetting)
+            With CObj(myAbstractMfpView(TreeItem_IpFilterAdmission)) ' MfpAdmissionSetting: out of the build
                 .ResetObjectToGUI(objDeviceAdminSetting)
                 .ReviewSubItem()
             End With
-            With CType(myAbstractMfpView(TreeItem_IpFilterRejection), MdiChild.AdminSetting.Network.IPFiltering.MfpRejectionSetting)
+            With CObj(myAbstractMfpView(TreeItem_IpFilterRejection)) ' MfpRejectionSetting: out of the build
                 .ResetObjectToGUI(objDeviceAdminSetting)
                 .ReviewSubItem()
             End With
@@ -439,7 +439,7 @@ Namespace GUI
                     Select Case .WhatIsMyServerType()
                         Case CEnumDefine.AuthServerType.ActiveDirectory
                             Return .ActiveDirectoryInfo.ActiveDirectoryDomain
-                        Case CEnumDefine.AuthServerType.LDAPServer
+                        Case CEnumDefine.AuthServerType.Ldap
                             Return .LdapServerInfo.ServerAddress
                         Case CEnumDefine.AuthServerType.Nds
                             Return .NdsInfo.NdsTree
@@ -480,7 +480,7 @@ Namespace GUI
                             ' Nds, Ntlm, NtlmV2, NdsOverTcpIp. Reordering that array changes which
                             ' name each type shows.
                             Return myServerType(0)
-                        Case CEnumDefine.AuthServerType.LDAPServer
+                        Case CEnumDefine.AuthServerType.Ldap
                             Return myServerType(1)
                         Case CEnumDefine.AuthServerType.Nds
                             Return myServerType(2)

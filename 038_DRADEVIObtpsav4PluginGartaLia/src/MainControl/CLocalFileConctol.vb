@@ -242,21 +242,21 @@ Namespace MainControl
                     abbr.AbbrNo = index.ToString("D3")
                     ' Empty slots are flagged NOPROCESS, unlike the page names below, which are
                     ' flagged MODIFY with IsEntry True.
-                    abbr.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NOPROCESS
+                    abbr.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                     .AbbrCollection.Add(abbr.Copy())
                 Next
 
                 For index As Integer = 1 To 100
                     Dim groupAbbr As New DataObjectV42.Device.Address.CGroupAbbr()
                     groupAbbr.GroupAbbrNo = index.ToString("D3")
-                    groupAbbr.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NOPROCESS
+                    groupAbbr.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                     .GroupAbbrCollection.Add(groupAbbr.Copy())
                 Next
 
                 For index As Integer = 1 To 400
                     Dim programKey As New DataObjectV42.Device.Address.CProgramKey()
                     programKey.KeyNo = index.ToString("D3")
-                    programKey.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NOPROCESS
+                    programKey.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                     .ProgramKeyCollection.Add(programKey.Copy())
                 Next
 
@@ -268,7 +268,7 @@ Namespace MainControl
                     pageName.Index = index.ToString()
                     pageName.Name = "PAGE" + index.ToString()
                     pageName.IsEntry = True
-                    pageName.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.MODIFY
+                    pageName.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                     .ProgramPageNameInf.ProgramPageNameList.Add(pageName.Copy())
                 Next
 
@@ -956,8 +956,8 @@ Namespace MainControl
                 Dim abbrs As DataObjectV42.Device.Address.CAbbr = _Device.DeviceData.Address.AbbrCollection.Item(index)
 
                 Select Case abbrs.EditFlag
-                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.UNCHANGED, _
-                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ADD
+                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
                         If (abbrs.SendConfiguration.AddressInfo.SendMode = "Box") Then
                             If (abbrs.SendConfiguration.AddressInfo.BoxMode.BoxID Is Nothing OrElse _
                                 abbrs.SendConfiguration.AddressInfo.BoxMode.BoxID.Equals("")) Then
@@ -985,8 +985,8 @@ Namespace MainControl
                 Dim programs As DataObjectV42.Device.Address.CProgramKey = _Device.DeviceData.Address.ProgramKeyCollection.Item(index)
 
                 Select Case programs.EditFlag
-                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.UNCHANGED, _
-                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ADD
+                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
                         If (programs.SendConfiguration.AddressInfo.SendMode = "Box") Then
                             If (programs.SendConfiguration.AddressInfo.BoxMode.BoxID Is Nothing OrElse _
                                 programs.SendConfiguration.AddressInfo.BoxMode.BoxID.Equals("")) Then
@@ -1011,21 +1011,21 @@ Namespace MainControl
                 Dim abbrs As DataObjectV42.Device.Address.CAbbr = _Device.DeviceData.Address.AbbrCollection.Item(index)
 
                 Select Case abbrs.EditFlag
-                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.UNCHANGED, _
-                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ADD
+                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
                         ' Only UNCHANGED and ADD entries are promoted to MODIFY. Entries already
                         ' MODIFY or NOPROCESS fall through the Select and are written back
                         ' unchanged.
-                        abbrs.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.MODIFY
+                        abbrs.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                         psa.v4.Plugin.GartaLia.Utility.CAddressSetting.UpdateSmbData(abbrs.SendConfiguration.AddressInfo)
                     ' A deleted address slot is not removed from the collection. It is swapped for
                     ' a blank entry that keeps only its AbbrNo and is flagged NOPROCESS, so the
                     ' count and numbering of slots stay fixed.
-                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DELETE '既存データを削除する場合削除に書き換える
+                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted '既存データを削除する場合削除に書き換える
 
                         Dim sDAbbrs As New DataObjectV42.Device.Address.CAbbr()
                         sDAbbrs.AbbrNo = abbrs.AbbrNo
-                        sDAbbrs.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NOPROCESS
+                        sDAbbrs.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                         abbrs = sDAbbrs
 
                 End Select
@@ -1037,14 +1037,14 @@ Namespace MainControl
                 Dim gAbbrs As DataObjectV42.Device.Address.CGroupAbbr = _Device.DeviceData.Address.GroupAbbrCollection.Item(index)
 
                 Select Case gAbbrs.EditFlag
-                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.UNCHANGED, _
-                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ADD
-                        gAbbrs.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.MODIFY
-                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DELETE '既存データを削除する場合削除に書き換える
+                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                        gAbbrs.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted '既存データを削除する場合削除に書き換える
 
                         Dim gdAbbrs As New DataObjectV42.Device.Address.CGroupAbbr()
                         gdAbbrs.GroupAbbrNo = gAbbrs.GroupAbbrNo
-                        gdAbbrs.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NOPROCESS
+                        gdAbbrs.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                         gAbbrs = gdAbbrs
 
                 End Select
@@ -1055,15 +1055,15 @@ Namespace MainControl
                 Dim programs As DataObjectV42.Device.Address.CProgramKey = _Device.DeviceData.Address.ProgramKeyCollection.Item(index)
 
                 Select Case programs.EditFlag
-                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.UNCHANGED, _
-                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ADD
-                        programs.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.MODIFY
+                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                        programs.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                         psa.v4.Plugin.GartaLia.Utility.CAddressSetting.UpdateSmbData(programs.SendConfiguration.AddressInfo)
-                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DELETE '既存データを削除する場合削除に書き換える
+                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted '既存データを削除する場合削除に書き換える
 
                         Dim pdAbbrs As New DataObjectV42.Device.Address.CProgramKey()
                         pdAbbrs.KeyNo = programs.KeyNo
-                        pdAbbrs.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NOPROCESS
+                        pdAbbrs.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                         programs = pdAbbrs
 
                 End Select
@@ -1074,14 +1074,14 @@ Namespace MainControl
                 Dim programs As DataObjectV42.Device.Address.Parameter.CProgramPageName = _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Item(index)
 
                 Select Case programs.EditFlag
-                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.UNCHANGED, _
-                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ADD
-                        programs.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.MODIFY
-                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DELETE '既存データを削除する場合削除に書き換える
+                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                        programs.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted '既存データを削除する場合削除に書き換える
 
                         Dim pdAbbrs As New DataObjectV42.Device.Address.Parameter.CProgramPageName()
                         pdAbbrs.Index = programs.Index
-                        pdAbbrs.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NOPROCESS
+                        pdAbbrs.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                         programs = pdAbbrs
 
                 End Select
@@ -1092,58 +1092,58 @@ Namespace MainControl
                 Dim meSub As Integer
                 For meSub = 0 To .SubjectSettingList.Count - 1
                     Select Case .SubjectSettingList(meSub).EditFlag
-                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.UNCHANGED, _
-                             DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ADD
-                            .SubjectSettingList(meSub).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.MODIFY
+                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                            .SubjectSettingList(meSub).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         ' Deleted subject entries keep their slot. They are marked not entered,
                         ' cleared and set to NOPROCESS.
-                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DELETE
+                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                             '削除されたエントリーをクリア
                             .SubjectSettingList(meSub).Entry = Boolean.FalseString
                             .SubjectSettingList(meSub).ClearData()
-                            .SubjectSettingList(meSub).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NOPROCESS
+                            .SubjectSettingList(meSub).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                     End Select
                 Next
 
                 For meSub = 0 To .ContentSettingList.Count - 1
                     Select Case .ContentSettingList(meSub).EditFlag
-                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.UNCHANGED, _
-                             DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ADD
-                            .ContentSettingList(meSub).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.MODIFY
+                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                            .ContentSettingList(meSub).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         ' Content, prefix and suffix settings are also fixed slots. A deleted one
                         ' is cleared in place rather than removed.
-                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DELETE
+                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                             '削除されたエントリーをクリア
                             .ContentSettingList(meSub).ClearData()
-                            .ContentSettingList(meSub).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NOPROCESS
+                            .ContentSettingList(meSub).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                     End Select
                 Next
 
                 For meSub = 0 To .PrefixSettingList.Count - 1
                     Select Case .PrefixSettingList(meSub).EditFlag
-                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.UNCHANGED, _
-                             DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ADD
-                            .PrefixSettingList(meSub).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.MODIFY
+                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                            .PrefixSettingList(meSub).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DELETE
+                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                             '削除されたエントリーをクリア
                             .PrefixSettingList(meSub).ClearData()
-                            .PrefixSettingList(meSub).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NOPROCESS
+                            .PrefixSettingList(meSub).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                     End Select
                 Next
 
                 For meSub = 0 To .SuffixSettingList.Count - 1
                     Select Case .SuffixSettingList(meSub).EditFlag
-                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.UNCHANGED, _
-                             DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ADD
-                            .SuffixSettingList(meSub).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.MODIFY
+                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                            .SuffixSettingList(meSub).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DELETE
+                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                             '削除されたエントリーをクリア
                             .SuffixSettingList(meSub).ClearData()
-                            .SuffixSettingList(meSub).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NOPROCESS
+                            .SuffixSettingList(meSub).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                     End Select
                 Next
             End With
@@ -1151,7 +1151,7 @@ Namespace MainControl
 
             psa.v4.Plugin.GartaLia.Utility.CAuthSetting.UpdateSmbData(_Device.DeviceData.Authentication.AuthSetting)
             ' The auth setting is marked MODIFY on every save, whatever its previous flag.
-            _Device.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.MODIFY
+            _Device.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
             '認証ユーザー情報をクリア	begin
             If (_Device.DeviceData.Authentication.AuthSetting.AuthAndPrintSetting.IsAuthAndPrintEnable) Then
                 _Device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.PrinterJobStoreMode = "On"
@@ -1163,7 +1163,7 @@ Namespace MainControl
             ' that have already been visited, so no entry is skipped.
             For index = _Device.DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
                 Select Case _Device.DeviceData.Authentication.UserCollection.Item(index).EditFlag
-                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DELETE '削除された項目
+                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted '削除された項目
                         _Device.DeviceData.Authentication.UserCollection.RemoveAt(index)
                 End Select
             Next
@@ -1186,7 +1186,7 @@ Namespace MainControl
 
                         '== Check =====================================================================================
                         Select Case auser.EditFlag
-                            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ADD           '新規追加
+                            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended           '新規追加
                                 '-- Process ----------------------------------------------------------------------------------
                                 Dim box As New DataObjectV42.Device.Box.CBoxInfo
                                 box.ComInf.BoxName = auser.AuthUserSetting.AuthNo
@@ -1209,10 +1209,10 @@ Namespace MainControl
 
                 '== Check =====================================================================================
                 Select Case auser.EditFlag
-                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.UNCHANGED, _
-                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.MODIFY        '未変更・新規追加・変更
-                        auser.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.MODIFY
+                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified        '未変更・新規追加・変更
+                        auser.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         ' Biometric data is linked only when the device setting is biometric and
                         ' the user actually holds non-empty AuthData. Users without data keep
@@ -1253,7 +1253,7 @@ Namespace MainControl
             '                           begin
             For index = _Device.DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
                 Select Case _Device.DeviceData.Authentication.TrackCollection.Item(index).EditFlag
-                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DELETE '削除された項目
+                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted '削除された項目
                         _Device.DeviceData.Authentication.TrackCollection.RemoveAt(index)
                 End Select
             Next
@@ -1261,10 +1261,10 @@ Namespace MainControl
             For index = _Device.DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
                 Dim auser As DataObjectV42.Device.UserAuth.CTrackInfo = _Device.DeviceData.Authentication.TrackCollection.Item(index)
                 Select Case auser.EditFlag
-                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.UNCHANGED, _
-                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.MODIFY        '未変更・新規追加・変更
-                        auser.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.MODIFY
+                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified        '未変更・新規追加・変更
+                        auser.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                 End Select
                 _Device.DeviceData.Authentication.TrackCollection.Item(index) = auser
             Next
@@ -1283,19 +1283,19 @@ Namespace MainControl
                 Dim cServer As DataObjectV42.Device.UserAuth.Parameter.CAuthenticationServerInfo = _Device.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(index)
 
                 Select Case cServer.EditFlag
-                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.UNCHANGED, _
-                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.MODIFY
-                        cServer.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.MODIFY
+                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                        cServer.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                         cServer.IsEntryInfo = True
                     ' Authentication servers are kept as fixed slots. A deleted one becomes a
                     ' blank entry with the same Index, IsEntryInfo False and NOPROCESS, while live
                     ' ones are marked MODIFY with IsEntryInfo True.
-                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DELETE '既存データを削除する場合削除に書き換える
+                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted '既存データを削除する場合削除に書き換える
                         Dim sCServer As New DataObjectV42.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                         sCServer.Index = cServer.Index
                         sCServer.IsEntryInfo = False
-                        sCServer.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NOPROCESS
+                        sCServer.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                         cServer = sCServer
 
                 End Select

@@ -207,6 +207,20 @@ Namespace MainControl
         ''' <summary>
         ''' MFP情報のロードを行う(リモート)。
         ''' </summary>
+        ''' <summary>
+        ''' Reads from the local file when the device is managed from one, else from the device.
+        ''' </summary>
+        Private Function executeLoad() As Boolean
+            If m_DeviceManagementInfo.IsLocalFileManagement Then
+                loadLocalMfpInfoV4()
+                AddHandler OnNextLocal, AddressOf m_Parent.OnNextProgress
+                RaiseEvent OnNextLocal(100)
+            Else
+                loadMfpInfo()
+            End If
+            Return m_LoadResult
+        End Function
+
         Private Sub loadMfpInfo()
             Dim loadInfoControl As CLoadController
 
@@ -248,8 +262,8 @@ Namespace MainControl
                     If m_Reload = False Then
 
                         'エラー発生時、処理をキャンセルか正常終了した時はエラーメッセージを表示させない。
-                        If m_LastError <> ESDKLIBERROR.ERR_NONE _
-                            AndAlso m_LastError <> ESDKLIBERROR.ERR_USER_CANCEL Then
+                        If m_LastError <> ESDKLIBERROR.NO_ERROR _
+                            AndAlso m_LastError <> ESDKLIBERROR.USER_CANCEL Then
                             ' エラーメッセージを表示する
                             Dim ErrMsg As New CMessageBox(m_GartaLia.MessageBoxTitle)
 

@@ -118,6 +118,20 @@ Namespace MainControl
         ''' <summary>
         ''' ローカルファイルへの書き込み処理
         ''' </summary>
+        ''' <summary>
+        ''' Writes to the local file when the device is managed from one, else to the device.
+        ''' </summary>
+        Private Function executeWrite() As Boolean
+            If m_DeviceManagementInfo.IsLocalFileManagement Then
+                writeMfpToFile()
+                AddHandler OnNextLocal, AddressOf m_Parent.OnNextProgress
+                RaiseEvent OnNextLocal(100)
+            Else
+                writeMfpInfo()
+            End If
+            Return m_LoadResult
+        End Function
+
         Private Sub writeMfpToFile()
             ' The file is read back even when the write failed, so m_Device always reflects what
             ' is stored on disk.
@@ -171,7 +185,7 @@ Namespace MainControl
                 'パス変換処理を行うか判定。
                 'パスの変換監視
                 Select Case targetData.Address.AbbrCollection(index).EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.Add, Device.Common.CEnumDefine.EEditFlag.Edit
+                    Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Modified
                         '追加・編集があった場合は変換処理を実行
                         '処理内容はメソッド内で完結させる
                         CAddressSetting.UpdateSmbData(targetData.Address.AbbrCollection(index).SendConfiguration.AddressInfo)
@@ -183,7 +197,7 @@ Namespace MainControl
                 'パス変換処理を行うか判定。
                 'パスの変換監視
                 Select Case targetData.Address.ProgramKeyCollection(index).EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.Add, Device.Common.CEnumDefine.EEditFlag.Edit
+                    Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Modified
                         '追加・編集があった場合は変換処理を実行
                         '処理内容はメソッド内で完結させる
                         CAddressSetting.UpdateSmbData(targetData.Address.ProgramKeyCollection(index).SendConfiguration.AddressInfo)
@@ -195,7 +209,7 @@ Namespace MainControl
             '認証サーバ変更あり、なしでパスを変換するか判定
             Select Case targetData.Authentication.AuthSetting.EditFlag
                 ' Auth settings are converted only on Edit; an Add flag does not trigger it.
-                Case Device.Common.CEnumDefine.EEditFlag.Edit
+                Case Device.Common.CEnumDefine.EEditFlag.Modified
                     CAuthSetting.UpdateSmbData(targetData.Authentication.AuthSetting)
             End Select
 

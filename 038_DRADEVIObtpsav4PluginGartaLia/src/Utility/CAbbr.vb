@@ -112,7 +112,7 @@ Namespace Utility
                                                devDate, _
                                                IsPrefixSuffix) Then
 
-                            .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ErrSelfEntry
+                            .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
                         End If
                     End If
                 End With
@@ -199,9 +199,9 @@ Namespace Utility
             For Each objAbbr In objAbbrCollection
                 With objAbbr
                     Select Case .EditFlag
-                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Unchanged, _
-                                DataObjectV42.Device.Common.CEnumDefine.EEditFlag.EditDataLoad, _
-                                DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ImportData
+                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
                             intEntryCount = intEntryCount + 1
                     End Select
                 End With
@@ -279,8 +279,8 @@ Namespace Utility
             strErrorResource = ""
             For i = 0 To objFromData.Count - 1
                 For j = intAddressIndex To objToData.Count - 1
-                    If objToData(j).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NewEntry Then
-                        objFromData(i).EditFlag = DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.EditDataLoad
+                    If objToData(j).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
+                        objFromData(i).EditFlag = DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' The source is stamped with the target slot's number before conversion so
                         ' the converted entry keeps that slot's AbbrNo. This changes the caller's
                         ' source object.
@@ -296,7 +296,7 @@ Namespace Utility
                                          Boolean.TrueString, _
                                          Now.ToString, _
                                          IsPrefixSUffix) Then
-                            objToData(j).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ErrSelfEntry
+                            objToData(j).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
                         End If
 
                         intAddressIndex = j + 1
@@ -411,7 +411,7 @@ Namespace Utility
                             End If
                         ' Ldap entries are never pasted, and modes not listed here, such as None,
                         ' are dropped too.
-                        Case DataObjectV42.Device.Common.CEnumDefine.SendModeType.Ldap
+                        Case DataObjectV42.Device.Common.CEnumDefine.SendModeType.UniversalSend
                         Case DataObjectV42.Device.Common.CEnumDefine.SendModeType.SipFax
                             If objParameterInfo.IsSupportSipFax(objMyDeviceInfo) Then
                                 objAbbr = objClipAbbr.Copy ''すべてコピー可能
@@ -444,7 +444,7 @@ Namespace Utility
             Next
 
             ' Outside the Global market, search keys from the ConvertItemData list become "Other".
-            If objMyDeviceInfo.WhatIsMyMarketArea <> DataObjectV42.Device.Common.CEnumDefine.MarketAreaType.[Global] Then
+            If objMyDeviceInfo.WhatIsMyMarketArea <> DataObjectV42.Device.Common.CEnumDefine.MarketAreaType.Japan Then
                 ConvertItemData(objReturnAbbrCollection)
             End If
 
@@ -471,7 +471,7 @@ Namespace Utility
             Dim objOriginalSendGroup As DataObjectV42.Device.Common.CEnumDefine.SendGroupType = GetSendGroupType(objOriginalAbbr.SendConfiguration.AddressInfo.SendMode)
             Dim objEditSendGroup As DataObjectV42.Device.Common.CEnumDefine.SendGroupType = GetSendGroupType(objEditAbbr.SendConfiguration.AddressInfo.SendMode)
 
-            If objEditAbbr.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NewEntry Then
+            If objEditAbbr.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                 Return DialogResult.OK
             End If
 
@@ -488,7 +488,7 @@ Namespace Utility
                 For Each objGroupAbbr As DataObjectV42.Device.Address.CGroupAbbr In objGroupAbbrCollection
                     With objGroupAbbr
                         If .isEntry() Or .isError() Then
-                            If objEditSendGroup = DataObjectV42.Device.Common.CEnumDefine.SendGroupType.Abbr Then Exit For
+                            If objEditSendGroup = DataObjectV42.Device.Common.CEnumDefine.SendGroupType.DoNotCare Then Exit For
                             If .WhatIsMySendGroup() = objEditSendGroup Then Continue For
 
                             intValue = -1
@@ -504,7 +504,7 @@ Namespace Utility
                             Next
                             If intValue <> -1 Then
                                 .AbbrNoList.RemoveAt(intValue)
-                                If .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ImportData Then .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Unchanged
+                                If .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended Then .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                                 intAbbrNoCount = intAbbrNoCount - 1
                             End If
                             ' This runs whether or not anything was removed. A live group whose
@@ -523,7 +523,7 @@ Namespace Utility
                 For Each objProgramKey As DataObjectV42.Device.Address.CProgramKey In objProgramKeyCollection
                     With objProgramKey
                         If .IsEntry() Or .IsError() Then
-                            If objEditSendGroup = DataObjectV42.Device.Common.CEnumDefine.SendGroupType.Abbr Then Exit For
+                            If objEditSendGroup = DataObjectV42.Device.Common.CEnumDefine.SendGroupType.DoNotCare Then Exit For
                             If .WhatIsMySendGroup = objEditSendGroup Then Continue For
 
                             If .WhatIsMySendMode = DataObjectV42.Device.Common.CEnumDefine.SendModeType.Abbr Then
@@ -552,7 +552,7 @@ Namespace Utility
 
             Select Case strSendMode
                 Case "Email"
-                    objSendGroupType = DataObjectV42.Device.Common.CEnumDefine.SendGroupType.Abbr
+                    objSendGroupType = DataObjectV42.Device.Common.CEnumDefine.SendGroupType.DoNotCare
                 Case "Ftp"
                     objSendGroupType = DataObjectV42.Device.Common.CEnumDefine.SendGroupType.Scan
                 Case "Smb"
@@ -560,19 +560,19 @@ Namespace Utility
                 Case "Fax"
                     objSendGroupType = DataObjectV42.Device.Common.CEnumDefine.SendGroupType.Fax
                 Case "Box"
-                    objSendGroupType = DataObjectV42.Device.Common.CEnumDefine.SendGroupType.Abbr
+                    objSendGroupType = DataObjectV42.Device.Common.CEnumDefine.SendGroupType.DoNotCare
                 Case "Ifax"
-                    objSendGroupType = DataObjectV42.Device.Common.CEnumDefine.SendGroupType.Abbr
+                    objSendGroupType = DataObjectV42.Device.Common.CEnumDefine.SendGroupType.DoNotCare
                 Case "Abbr"
-                    objSendGroupType = DataObjectV42.Device.Common.CEnumDefine.SendGroupType.Abbr
+                    objSendGroupType = DataObjectV42.Device.Common.CEnumDefine.SendGroupType.DoNotCare
                 Case "GroupAbbr"
-                    objSendGroupType = DataObjectV42.Device.Common.CEnumDefine.SendGroupType.Abbr
+                    objSendGroupType = DataObjectV42.Device.Common.CEnumDefine.SendGroupType.DoNotCare
                 Case "UniversalSend"
-                    objSendGroupType = DataObjectV42.Device.Common.CEnumDefine.SendGroupType.Abbr
+                    objSendGroupType = DataObjectV42.Device.Common.CEnumDefine.SendGroupType.DoNotCare
                 Case "None"
-                    objSendGroupType = DataObjectV42.Device.Common.CEnumDefine.SendGroupType.Abbr
+                    objSendGroupType = DataObjectV42.Device.Common.CEnumDefine.SendGroupType.DoNotCare
                 Case ""
-                    objSendGroupType = DataObjectV42.Device.Common.CEnumDefine.SendGroupType.Abbr
+                    objSendGroupType = DataObjectV42.Device.Common.CEnumDefine.SendGroupType.DoNotCare
                 Case "SipFax"
                 Case "IPAddressFax"
                 Case Else
@@ -633,9 +633,9 @@ Namespace Utility
             strErrorResource = ""
             For i = 0 To objFromData.Count - 1
                 For j = intAddressIndex To objToData.Count - 1
-                    If objToData(j).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NewEntry Then
+                    If objToData(j).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
 
-                        objFromData(i).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.EditDataLoad
+                        objFromData(i).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                         objFromData(i).AbbrNo = objToData(j).AbbrNo
                         ' The source object itself, not a copy, goes into the slot, so later
                         ' changes to the source entry also show in the target collection.
@@ -655,7 +655,7 @@ Namespace Utility
                                          Boolean.TrueString, _
                                          Now.ToString, _
                                          IsPrefixSuffix) Then
-                            objToData(j).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ErrSelfEntry
+                            objToData(j).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
                         End If
 
                         intAddressIndex = j + 1
@@ -679,10 +679,10 @@ Namespace Utility
             For Each objAbbr In objAbbrCollection
                 With objAbbr
                     Select Case .EditFlag
-                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Unchanged, _
-                                DataObjectV42.Device.Common.CEnumDefine.EEditFlag.EditDataLoad, _
-                                DataObjectV42.Device.Common.CEnumDefine.EEditFlag.AddDataLoad, _
-                                DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ImportData
+                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
                             intEntryCount = intEntryCount + 1
                     End Select
                 End With

@@ -59,12 +59,12 @@ Namespace Utility
                             '-----------------------------------------------------------------------
                             'Edit Flag
                             '-----------------------------------------------------------------------
-                            .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.fromWebFromService
+                            .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Else
                             '-----------------------------------------------------------------------
                             'Edit Flag
                             '-----------------------------------------------------------------------
-                            .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.fromWebOnly
+                            .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         End If
                     ' A registered entry that is not faulty is also reset to its defaults. Its new
                     ' flag depends only on its own current flag, not on the original collection.
@@ -74,16 +74,16 @@ Namespace Utility
                         ' fromWebOnly, and every other value, fromWebOnly included, becomes
                         ' fromWebFromService.
                         Select Case .EditFlag
-                            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.fromService
+                            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
                                 '-----------------------------------------------------------------------
                                 'Edit Flag
                                 '-----------------------------------------------------------------------
-                                .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.fromWebOnly
+                                .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             Case Else
                                 '-----------------------------------------------------------------------
                                 'Edit Flag
                                 '-----------------------------------------------------------------------
-                                .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.fromWebFromService
+                                .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                         End Select
                     End If
                 End With
@@ -120,26 +120,26 @@ Namespace Utility
                             '-----------------------------------------------------------------------
                             'Edit Flag
                             '-----------------------------------------------------------------------
-                            .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.fromWebFromService
+                            .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Else
                             '-----------------------------------------------------------------------
                             'Edit Flag
                             '-----------------------------------------------------------------------
-                            .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.fromWebOnly
+                            .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         End If
                     ElseIf .IsEntry Then
                         .SetDefault(False)
                         Select Case .EditFlag
-                            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.fromService
+                            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
                                 '-----------------------------------------------------------------------
                                 'Edit Flag
                                 '-----------------------------------------------------------------------
-                                .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.fromWebOnly
+                                .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             Case Else
                                 '-----------------------------------------------------------------------
                                 'Edit Flag
                                 '-----------------------------------------------------------------------
-                                .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.fromWebFromService
+                                .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                         End Select
                     End If
                 End With
@@ -176,26 +176,26 @@ Namespace Utility
                             '-----------------------------------------------------------------------
                             'Edit Flag
                             '-----------------------------------------------------------------------
-                            .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.fromWebFromService
+                            .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Else
                             '-----------------------------------------------------------------------
                             'Edit Flag
                             '-----------------------------------------------------------------------
-                            .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.fromWebOnly
+                            .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         End If
                     ElseIf .IsEntry Then
                         .SetDefault(False)
                         Select Case .EditFlag
-                            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.fromService
+                            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
                                 '-----------------------------------------------------------------------
                                 'Edit Flag
                                 '-----------------------------------------------------------------------
-                                .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.fromWebOnly
+                                .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             Case Else
                                 '-----------------------------------------------------------------------
                                 'Edit Flag
                                 '-----------------------------------------------------------------------
-                                .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.fromWebFromService
+                                .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                         End Select
                     End If
                 End With

@@ -133,7 +133,7 @@ Namespace Utility
             ' Marks the entry as a data error and points the error at the server name field.
             If CAuthServerSetting.IsDuplicate(objAuthenticationServerInfo, intListIndex, objAuthenticationServerInfoList) Then
                 'EditStatus変更
-                objAuthenticationServerInfo.EditFlag = CEnumDefine.EEditFlag.DataError
+                objAuthenticationServerInfo.EditFlag = CEnumDefine.EEditFlag.OnError
                 strErrorResource = "ValidateError_ServerNameDuplicated"
                 Define.Validater.ErrorItem_AUTH_SETTING_AUTHENTICATION_SERVER_INFO = Define.Constant.Fixed.AUTH_SETTING_AUTHENTICATION_SERVER_INFO.ServerName
                 Return False
@@ -163,7 +163,7 @@ Namespace Utility
                     ' discarded. A duplicate first gets DataError from Validator and then
                     ' InputError here, so after the loop every failed entry carries InputError.
                     If .Item(i).IsEntry AndAlso Not CAuthServerSetting.Validator(.Item(i), i, objAuthenticationServerInfoList, str) Then
-                        .Item(i).EditFlag = CEnumDefine.EEditFlag.InputError
+                        .Item(i).EditFlag = CEnumDefine.EEditFlag.OnError
                     End If
                 Next
             End With

@@ -30,7 +30,7 @@ Namespace Utility
 		''' </summary>
 		Public Shared Function IsUserAuthAndTrack(ByVal objAuthSetting As UserAuth.CAuthSetting) As Boolean
 			Select Case objAuthSetting.SimpleAuthenticateMode
-				Case UserAuth.CAuthSetting.EAuthModeSimple.UserAndTrack
+				Case UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
 					Return True
 				Case Else
 					Return False
@@ -68,7 +68,7 @@ Namespace Utility
             If Not SecurityValidator(objAuthSetting, objSecurity, strSecurityErrorResourceList, objSecurityErrorItemList) Then
                 ' Only a security failure sets EditFlag here. A format failure returns with the
                 ' flag as it was.
-                objAuthSetting.EditFlag = CEnumDefine.EEditFlag.Propagated
+                objAuthSetting.EditFlag = CEnumDefine.EEditFlag.Modified
                 Return False
             End If
             Return True
@@ -354,7 +354,7 @@ Namespace Utility
 					Exit Sub
 				End Try
 
-				If .SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.UserAndTrack Then
+				If .SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
 					' Scales the stored count down by ten. Convert.ToInt32 rounds halves to even,
 					' so the added 0.05 lifts exact halves upward: "25" gives 2.55 and so 3, not
 					' 2. "4" gives 0.45 and so 0, which the checks below raise to 1.
@@ -395,10 +395,10 @@ Namespace Utility
 					' This runs after the scaling. Track and NoAuth get "0" and UserList gets all
 					' of MaxEntry, so the scaled value survives only for UserAndTrack and for
 					' modes not listed here.
-					Case UserAuth.CAuthSetting.EAuthModeSimple.AuthModeTrack, UserAuth.CAuthSetting.EAuthModeSimple.NoAuth
+					Case UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount, UserAuth.CAuthSetting.EAuthModeSimple.None
 						.AuthMode.AssignedAuthUser = "0"
 
-					Case UserAuth.CAuthSetting.EAuthModeSimple.AuthModeUserList
+					Case UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
 						.AuthMode.AssignedAuthUser = objAuthentication.AuthCapability.MaxEntry
 
 				End Select

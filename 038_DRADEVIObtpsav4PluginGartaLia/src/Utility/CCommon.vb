@@ -67,7 +67,7 @@ Namespace Utility
 		''' </history>
 		Public Shared Sub CheckDefaultData(ByVal objDeviceData As CDeviceData)
 			Dim intKeyNumber As Integer
-			Dim objAbbrGetORG As New CAbbr
+			Dim objAbbrGetORG As New Address.CAbbr
 
 			' Each block copies only the key number and EditFlag from one stored entry into a
 			' freshly constructed object and then compares the two. A mismatch means the stored
@@ -90,7 +90,7 @@ Namespace Utility
 				End If
 			End With
 
-			Dim objGroupAbbrGetORG As New CGroupAbbr
+			Dim objGroupAbbrGetORG As New Address.CGroupAbbr
 
 			With objDeviceData.Address.GroupAbbrCollection
 				intKeyNumber = 99

@@ -60,7 +60,7 @@ Public Class CGroupAbbr
             Select Case objGroupAbbr.EditFlag
                 ' A group counts as an entry when it is loaded, newly entered or in error; Delete,
                 ' NoEntry and any other flag count as empty.
-                Case EEditFlag.LoadData, EEditFlag.Entry, EEditFlag.Error
+                Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.OnError
                     intEntryCount += 1
             End Select
         Next
@@ -127,7 +127,7 @@ Public Class CGroupAbbr
                         ' group left empty is cleared and its program key links are removed
                         ' whatever its earlier flag.
                         If .AbbrNoList.Count > 0 Then
-                            .EditFlag = EEditFlag.Entry
+                            .EditFlag = EEditFlag.Appended
                         Else
                             ' Taken before SetDefault so the choice below uses the state the group
                             ' had before it was cleared.
@@ -140,10 +140,10 @@ Public Class CGroupAbbr
                                 ' A group that came from the device becomes Delete. Only groups
                                 ' that did not come from the device have their TSI routing cleared
                                 ' here.
-                                Case EEditFlag.LoadData
-                                    .EditFlag = EEditFlag.Delete
+                                Case EEditFlag.Registered
+                                    .EditFlag = EEditFlag.Deleted
                                 Case Else
-                                    .EditFlag = EEditFlag.NoEntry
+                                    .EditFlag = EEditFlag.NotRegistered
                                     If CGroupAbbr.IsLinkToTsi(TsiList, objGroupAbbr) = True Then
                                         RemoveTsiGroupAbbr(objGroupAbbr.GroupAbbrNo, TsiList)
                                     End If
@@ -233,7 +233,7 @@ Public Class CGroupAbbr
                                                ByVal objParameterInfo As CParameterInfo) As DialogResult
 
         ' A deleted group needs no confirmation, and its program keys are left as they are.
-        If objEditGroupAbbr.EditFlag = EEditFlag.Delete Then
+        If objEditGroupAbbr.EditFlag = EEditFlag.Deleted Then
             Return DialogResult.OK
         End If
 
@@ -277,14 +277,14 @@ Public Class CGroupAbbr
             ' Entries never sent to the device become NoEntry. Loaded or update-error entries
             ' become Delete so the removal is sent. Any other flag is kept.
             Select Case .EditFlag
-                Case EEditFlag.Entry, EEditFlag.Error
-                    .EditFlag = EEditFlag.NoEntry
+                Case EEditFlag.Appended, EEditFlag.OnError
+                    .EditFlag = EEditFlag.NotRegistered
 
-                Case EEditFlag.LoadData
-                    .EditFlag = EEditFlag.Delete
+                Case EEditFlag.Registered
+                    .EditFlag = EEditFlag.Deleted
 
-                Case EEditFlag.UpdateError, EEditFlag.ErrorAndUpdate
-                    .EditFlag = EEditFlag.Delete
+                Case EEditFlag.OnError, EEditFlag.OnError
+                    .EditFlag = EEditFlag.Deleted
             End Select
 
             ' The group is cleared and its program key links are removed whatever its flag was.

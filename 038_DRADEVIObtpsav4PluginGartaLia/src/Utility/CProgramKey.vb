@@ -65,7 +65,7 @@ Namespace Utility
                 ' The mono-model check runs only when blnDoSendTypeNoneCheck is True. Import
                 ' passes False, so imported keys never reach it. A Mono target key fails here when
                 ' its scan settings are disabled.
-                If objProgramKey.WhatIsMyTargetModel() = Common.CEnumDefine.TargetModelType.Mono Then
+                If objProgramKey.WhatIsMyTargetModel() = Common.CEnumDefine.TargetModelType.Monochrome Then
                     If objProgramKey.IsEnableScanSetting = False Then
                         Validater.ErrorItem_ABBR = Constant.Fixed.ABBR.SendConfiguration_AddressInfo_SendMode
                         Validater.ErrorStatus = Constant.Fixed.ERR_STATUS.FormatPattern
@@ -142,7 +142,7 @@ Namespace Utility
                     ' this class an unqualified CProgramKey means this utility class, which is why
                     ' the data type is written with its full namespace everywhere.
                     If .IsEntry AndAlso CProgramKey.Validator(objProgramKey, strErrorResource, sUseBoxID, False, devDate, IsPrefixSuffix) = False Then
-                        .EditFlag = Common.CEnumDefine.EEditFlag.Disable_Entry
+                        .EditFlag = Common.CEnumDefine.EEditFlag.NotRegistered
                     End If
                 End With
             Next
@@ -159,9 +159,9 @@ Namespace Utility
             Dim objProgramKey As DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.CProgramKey
             For Each objProgramKey In objProgramKeyCollection
                 Select Case objProgramKey.EditFlag
-                    Case Common.CEnumDefine.EEditFlag.No_Edit _
-                        , Common.CEnumDefine.EEditFlag.Only_Edit _
-                        , Common.CEnumDefine.EEditFlag.Again_Entry
+                    Case Common.CEnumDefine.EEditFlag.Registered _
+                        , Common.CEnumDefine.EEditFlag.Modified _
+                        , Common.CEnumDefine.EEditFlag.Appended
                         intEntryCount += 1
                 End Select
             Next
@@ -237,10 +237,10 @@ Namespace Utility
                                 Dim sf As Common.CEnumDefine.EEditFlag = .EditFlag
                                 .SetDefault(False)
                                 Select Case sf
-                                    Case Common.CEnumDefine.EEditFlag.Only_Edit
-                                        .EditFlag = Common.CEnumDefine.EEditFlag.Error_No_Edit
+                                    Case Common.CEnumDefine.EEditFlag.Modified
+                                        .EditFlag = Common.CEnumDefine.EEditFlag.OnError
                                     Case Else
-                                        .EditFlag = Common.CEnumDefine.EEditFlag.Error_Entry
+                                        .EditFlag = Common.CEnumDefine.EEditFlag.OnError
                                 End Select
                             End If
                         End If
@@ -268,7 +268,7 @@ Namespace Utility
                                         rtn = True ' ASCII='Found Abbr Data by AbbrNo'...
                                         Exit For
                                     End If
-                                ElseIf .WhatIsMySendMode = Common.CEnumDefine.SendModeType.AbbrGroup Then
+                                ElseIf .WhatIsMySendMode = Common.CEnumDefine.SendModeType.GroupAbbr Then
                                     objGroupAbbr = Nothing
                                     objGroupAbbr = CGroupAbbr.GetGroupAbbrFromNo(objGroupAbbrCollection, _
                                                                                  CInt(.SendConfiguration.AddressInfo.GroupAbbrNo))
@@ -307,15 +307,15 @@ Namespace Utility
             If IsNumeric(strGroupAbbrNo) Then
                 For Each objProgramKey In objProgramKeyCollection
                     With objProgramKey
-                        If .WhatIsMySendMode = Common.CEnumDefine.SendModeType.AbbrGroup Then
+                        If .WhatIsMySendMode = Common.CEnumDefine.SendModeType.GroupAbbr Then
                             If CInt(.SendConfiguration.AddressInfo.GroupAbbrNo) = CInt(strGroupAbbrNo) Then
                                 Dim sf As Common.CEnumDefine.EEditFlag = .EditFlag
                                 .SetDefault(False)
                                 Select Case sf
-                                    Case Common.CEnumDefine.EEditFlag.Only_Edit
-                                        .EditFlag = Common.CEnumDefine.EEditFlag.Error_No_Edit
+                                    Case Common.CEnumDefine.EEditFlag.Modified
+                                        .EditFlag = Common.CEnumDefine.EEditFlag.OnError
                                     Case Else
-                                        .EditFlag = Common.CEnumDefine.EEditFlag.Error_Entry
+                                        .EditFlag = Common.CEnumDefine.EEditFlag.OnError
                                 End Select
                             End If
                         End If
@@ -335,7 +335,7 @@ Namespace Utility
                         Dim objProgramKey As DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.CProgramKey
                         For Each objProgramKey In objProgramKeyCollection
                             With objProgramKey
-                                If .WhatIsMySendMode = Common.CEnumDefine.SendModeType.AbbrGroup Then
+                                If .WhatIsMySendMode = Common.CEnumDefine.SendModeType.GroupAbbr Then
                                     If CInt(.SendConfiguration.AddressInfo.GroupAbbrNo) = CInt(strGroupAbbrNo) Then
                                         rtn = True
                                         Exit For
@@ -389,7 +389,7 @@ Namespace Utility
                         Select Case objProgramKey.WhatIsMySendMode
                             Case Common.CEnumDefine.SendModeType.SipFax, Common.CEnumDefine.SendModeType.IPAddressFax
                                 Select Case objProgramKey.WhatIsMyTargetModel
-                                    Case Common.CEnumDefine.TargetModelType.Mono
+                                    Case Common.CEnumDefine.TargetModelType.Monochrome
                                         .Add(New CComboBoxListItem("Pdf", CResource.GetResource("ScanFaxType_Pdf", "", "")))
                                     Case Common.CEnumDefine.TargetModelType.Color
                                         .Add(New CComboBoxListItem("Tiff", CResource.GetResource("FaxIfaxType_Tiff", "", "")))
@@ -997,19 +997,19 @@ Namespace Utility
 
                 ' Modify Start 20091002 83p1 Support flscap
                 Select Case objDeviceInfo.WhatIsMyFoolsCap()
-                    Case Common.CEnumDefine.FoolsCapType.Bizarea
+                    Case Common.CEnumDefine.FoolsCapType.Fls1
                         .Add(New CComboBoxListItem("Fls1", CResource.GetResource("SizeCode_Fls1", "", ""))) ''P003
-                    Case Common.CEnumDefine.FoolsCapType.Washitu
+                    Case Common.CEnumDefine.FoolsCapType.Fls2
                         .Add(New CComboBoxListItem("Fls2", CResource.GetResource("SizeCode_Fls2", "", "")))
-                    Case Common.CEnumDefine.FoolsCapType.ChemicalGreek
+                    Case Common.CEnumDefine.FoolsCapType.Fls3
                         .Add(New CComboBoxListItem("Fls3", CResource.GetResource("SizeCode_Fls3", "", "")))
-                    Case Common.CEnumDefine.FoolsCapType.Yoshi
+                    Case Common.CEnumDefine.FoolsCapType.Fls4
                         .Add(New CComboBoxListItem("Fls4", CResource.GetResource("SizeCode_Fls4", "", "")))
-                    Case Common.CEnumDefine.FoolsCapType.Gaibou
+                    Case Common.CEnumDefine.FoolsCapType.Fls5
                         .Add(New CComboBoxListItem("Fls5", CResource.GetResource("SizeCode_Fls5", "", "")))
-                    Case Common.CEnumDefine.FoolsCapType.FlsCap1inInch
+                    Case Common.CEnumDefine.FoolsCapType.Fls6
                         .Add(New CComboBoxListItem("Fls6", CResource.GetResource("SizeCode_Fls6", "", "")))
-                    Case Common.CEnumDefine.FoolsCapType.GaibouFlsCap1
+                    Case Common.CEnumDefine.FoolsCapType.None
                         ' No add
                 End Select
                 ' Modify End 20091002 83p1 Support flscap
@@ -1328,7 +1328,7 @@ Namespace Utility
                 Select Case objProgramKey.WhatIsMySendMode
                     Case Common.CEnumDefine.SendModeType.SipFax, Common.CEnumDefine.SendModeType.IPAddressFax
                         Select Case objProgramKey.WhatIsMyTargetModel
-                            Case Common.CEnumDefine.TargetModelType.Mono
+                            Case Common.CEnumDefine.TargetModelType.Monochrome
                                 .ScanConfiguration.FileFormat = "Pdf"
                             Case Else
                                 ''２．リファーのCA値設定
@@ -1351,14 +1351,14 @@ Namespace Utility
         Public Shared Sub DeleteProgramKey(ByVal objProgramKey As DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.CProgramKey)
             With objProgramKey
                 Select Case .EditFlag
-                    Case Common.CEnumDefine.EEditFlag.No_Edit _
-                        , Common.CEnumDefine.EEditFlag.Again_Entry
-                        .EditFlag = Common.CEnumDefine.EEditFlag.Error_Entry
-                    Case Common.CEnumDefine.EEditFlag.Only_Edit
-                        .EditFlag = Common.CEnumDefine.EEditFlag.Error_No_Edit
-                    Case Common.CEnumDefine.EEditFlag.Disable_Entry _
-                        , Common.CEnumDefine.EEditFlag.Disable_No_Edit
-                        .EditFlag = Common.CEnumDefine.EEditFlag.Error_No_Edit
+                    Case Common.CEnumDefine.EEditFlag.Registered _
+                        , Common.CEnumDefine.EEditFlag.Appended
+                        .EditFlag = Common.CEnumDefine.EEditFlag.OnError
+                    Case Common.CEnumDefine.EEditFlag.Modified
+                        .EditFlag = Common.CEnumDefine.EEditFlag.OnError
+                    Case Common.CEnumDefine.EEditFlag.NotRegistered _
+                        , Common.CEnumDefine.EEditFlag.NotRegistered
+                        .EditFlag = Common.CEnumDefine.EEditFlag.OnError
                 End Select
                 ' SettingDefault saves the name it finds and puts it back afterwards, so the blank
                 ' name set here is the name the key keeps.

@@ -57,7 +57,7 @@ Namespace Utility
             For i = 0 To objPageNameList.Count - 1
                 If objPageNameList(i).IsEntry Then
                     If Not Validator(objPageNameList(i), tmpErrorResource) Then
-                        objPageNameList(i).EditFlag = CEnumDefine.EEditFlag.Unmatch
+                        objPageNameList(i).EditFlag = CEnumDefine.EEditFlag.OnError
                     End If
                 End If
             Next

@@ -29,7 +29,7 @@ Namespace Utility
         ''' <summary>
         ''' 新規追加時の入力データの整合性をチェックします.
         ''' </summary>
-        Public Shared Function Validator(ByVal objAuthSetting As CAuthSetting, _
+        Public Shared Function Validator(ByVal objAuthSetting As DataObjectV42.Device.UserAuth.CAuthSetting, _
                                          ByVal objSecurity As CSecurity, _
                                          ByRef objTrackInfo As CTrackInfo, _
                                          ByVal intListIndex As Integer, _
@@ -40,8 +40,8 @@ Namespace Utility
 
             ' 必須チェック
             If (Not Define.Validater.Execute(objAuthSetting, objTrackInfo.TrackSetting)) Then
-                objTrackInfo.EditFlag = CEnumDefine.EEditFlag.INPUT_NG
-                strErrorResource = Library.CValidateError.ToResource(Define.Validater.ErrorStatus, Define.Validater.ErrorFormatPatternValue)
+                objTrackInfo.EditFlag = CEnumDefine.EEditFlag.OnError
+                strErrorResource = CValidateError.ToResource(Define.Validater.ErrorStatus, Define.Validater.ErrorFormatPatternValue)
                 Return False
             End If
 
@@ -50,14 +50,14 @@ Namespace Utility
                 ' ErrorItem_TRACK_SETTING is shared validator state. It points the screen at the
                 ' field that failed and is overwritten by the next failing entry.
                 Define.Validater.ErrorItem_TRACK_SETTING = Define.Constant.Fixed.TRACK_SETTING.TrackPassword
-                objTrackInfo.EditFlag = CEnumDefine.EEditFlag.INPUT_NG
+                objTrackInfo.EditFlag = CEnumDefine.EEditFlag.OnError
                 strErrorResource = "Error_PasswordAgreement"
                 Return False
             End If
 
             ' 重複チェック
             If IsDuplicate(objTrackInfo, intListIndex, objTrackCollection, objAuthSetting.TrackMode.TrackType) Then
-                objTrackInfo.EditFlag = CEnumDefine.EEditFlag.DUPLICATE_NG
+                objTrackInfo.EditFlag = CEnumDefine.EEditFlag.OnErrorDuplicate
                 If objAuthSetting.TrackMode.TrackType = "Password" Then
                     Define.Validater.ErrorItem_TRACK_SETTING = Define.Constant.Fixed.TRACK_SETTING.TrackPassword
                     strErrorResource = "ValidateError_PasswordDuplicated"
@@ -78,7 +78,7 @@ Namespace Utility
         ''' Only entries flagged ADD are validated. The result is kept in each entry's EditFlag, not
         ''' returned.
         ''' </summary>
-        Public Shared Sub ImportDataValidator(ByVal objAuthSetting As CAuthSetting, _
+        Public Shared Sub ImportDataValidator(ByVal objAuthSetting As DataObjectV42.Device.UserAuth.CAuthSetting, _
                                         ByVal objSecurity As CSecurity, _
                                         ByVal objTrackCollection As CTrackInfoCollection)
 
@@ -89,7 +89,7 @@ Namespace Utility
             For Each objTrackInfo In objTrackCollection
                 Select Case objTrackInfo.EditFlag
 
-                    Case CEnumDefine.EEditFlag.ADD
+                    Case CEnumDefine.EEditFlag.Appended
 
                         'Trackのvalidateチェックの場合、必須チェック（例外処理）の前に制限項目は初期化しておく必要がある
                         If objTrackInfo IsNot Nothing Then
@@ -112,7 +112,7 @@ Namespace Utility
         ''' Trackタブの設定に関する入力データの整合性をチェックします.
         ''' </summary>
         ''' <param name="objSecurity">キーオペレータ設定</param>
-        Public Shared Sub AllValidator(ByVal objAuthSetting As CAuthSetting, _
+        Public Shared Sub AllValidator(ByVal objAuthSetting As DataObjectV42.Device.UserAuth.CAuthSetting, _
                                        ByVal objSecurity As CSecurity, _
                                        ByVal objTrackCollection As CTrackInfoCollection, _
                                        ByVal objOriginalTrackCollection As CTrackInfoCollection)
@@ -142,7 +142,7 @@ Namespace Utility
 
 
                 'Item(intIndex)==CEnumDefine.EEditFlag.DEL  は 【次の比較】で常にTrueのため、必須チェックが未実施 暫定対応
-                If (objList(intIndex).EditFlag <> CEnumDefine.EEditFlag.DEL) Then
+                If (objList(intIndex).EditFlag <> CEnumDefine.EEditFlag.Deleted) Then
 
                     If (Validator(objAuthSetting, objSecurity, objList(intIndex), intIndex, objTrackCollection, strErrorResource) = True) Then
 
@@ -150,12 +150,12 @@ Namespace Utility
                         ' even if its values are unchanged.
                         If intIndex <= objOriginalTrackCollection.Count() - 1 Then
                             If objList(intIndex).Equals(objOriginalTrackCollection(intIndex)) Then
-                                objList(intIndex).EditFlag = CEnumDefine.EEditFlag.NON
+                                objList(intIndex).EditFlag = CEnumDefine.EEditFlag.Registered
                             Else
-                                objList(intIndex).EditFlag = CEnumDefine.EEditFlag.UP
+                                objList(intIndex).EditFlag = CEnumDefine.EEditFlag.Modified
                             End If
                         Else
-                            objList(intIndex).EditFlag = CEnumDefine.EEditFlag.ADD
+                            objList(intIndex).EditFlag = CEnumDefine.EEditFlag.Appended
                         End If
                     End If
                 End If
@@ -297,7 +297,7 @@ Namespace Utility
                 Dim objData As New CTrackInfo
 
                 With objData
-                    .EditFlag = CEnumDefine.EEditFlag.ADD
+                    .EditFlag = CEnumDefine.EEditFlag.Appended
                     ' TrackSetting
                     DataConvertV42.UnityToUnity.V20toV42.UserAuth.CTrack.ConvertTrackSetting(objFromData(i).TrackSetting, .TrackSetting)
 
@@ -334,7 +334,7 @@ Namespace Utility
 
             ' Trackの数設定
             For intIdx = 0 To objFromData.Count - 1 Step 1
-                objFromData(intIdx).EditFlag = CEnumDefine.EEditFlag.ADD
+                objFromData(intIdx).EditFlag = CEnumDefine.EEditFlag.Appended
 
                 'プリント機能をONに
                 If blnDoEnableInit = True Then

@@ -66,7 +66,7 @@ Namespace Utility
         Public Shared Function Validator( _
         ByRef objUserInfo As CUserInfo, _
         ByVal objSecurity As CSecurity, _
-        ByVal objAuthSetting As CAuthSetting, _
+        ByVal objAuthSetting As DataObjectV42.Device.UserAuth.CAuthSetting, _
         ByVal intListIndex As Integer, _
         ByVal objUserCollection As CUserInfoCollection, _
         ByVal objTrackCollection As CTrackInfoCollection, _
@@ -97,7 +97,7 @@ Namespace Utility
             ' Validate password format
             '-----------------------------------------------------------------------
             If Not Validater.Execute(objUserInfo.AuthUserSetting) Then
-                objUserInfo.EditFlag = Common.CEnumDefine.EEditFlag.INVALID
+                objUserInfo.EditFlag = Common.CEnumDefine.EEditFlag.OnError
 
                 ' The resource is built from Define.Validater.ErrorStatus and
                 ' ErrorFormatPatternValue as they stand after the format check above.
@@ -113,7 +113,7 @@ Namespace Utility
                 ' authentication the password is not checked here.
                 If SecurityValidator(objUserInfo, objSecurity) = False Then
                     Validater.ErrorItem_AUTH_USER_SETTING = AUTH_USER_SETTING.Password
-                    objUserInfo.EditFlag = Common.CEnumDefine.EEditFlag.INVALID
+                    objUserInfo.EditFlag = Common.CEnumDefine.EEditFlag.OnError
 
                     strErrorResource = "Error_PasswordAgreement"
                     Return False
@@ -152,7 +152,7 @@ Namespace Utility
                         ' add error information and exit current processing
                         '-----------------------------------------------------------------------
                         If blnExist = False Then
-                            objUserInfo.EditFlag = Common.CEnumDefine.EEditFlag.INVALID
+                            objUserInfo.EditFlag = Common.CEnumDefine.EEditFlag.OnError
 
                             strErrorResource = "ValidateError_TrackNameNoEntry"
 
@@ -217,7 +217,7 @@ Namespace Utility
                 ' add error information and exit current processing.
                 '-----------------------------------------------------------------------
                 If 0 <= FindResult Then
-                    objUserInfo.EditFlag = Common.CEnumDefine.EEditFlag.DUPLICATION_ERR
+                    objUserInfo.EditFlag = Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     strErrorResource = "ValidateError_UserNameDuplicated"
                     Return False
                 End If
@@ -409,7 +409,7 @@ Namespace Utility
         ''' <remarks></remarks>
         Public Shared Sub ImportDataValidator(ByVal objUserCollection As CUserInfoCollection, _
                                         ByVal objSecurity As CSecurity, _
-                                        ByVal objAuthSetting As CAuthSetting, _
+                                        ByVal objAuthSetting As DataObjectV42.Device.UserAuth.CAuthSetting, _
                                         ByVal objTrackCollection As CTrackInfoCollection, _
                                         ByVal blnDoTrackSetting As Boolean, _
                                         ByVal objDeviceInfo As CAuthDeviceSetting)
@@ -430,7 +430,7 @@ Namespace Utility
             '-----------------------------------------------------------------------
             For Each objUserInfo As CUserInfo In objUserCollection
                 With objUserInfo
-                    If .EditFlag = Common.CEnumDefine.EEditFlag.INSERT Then
+                    If .EditFlag = Common.CEnumDefine.EEditFlag.Appended Then
                         If Not objUserInfo Is Nothing Then
                             InitLimitValue(objUserInfo.AuthUserSetting)
                         End If
@@ -455,7 +455,7 @@ Namespace Utility
         ''' <remarks></remarks>
         Public Shared Sub AllValidator(ByVal objUserCollection As CUserInfoCollection, _
                                         ByVal objSecurity As CSecurity, _
-                                        ByVal objAuthSetting As CAuthSetting, _
+                                        ByVal objAuthSetting As DataObjectV42.Device.UserAuth.CAuthSetting, _
                                         ByVal objTrackCollection As CTrackInfoCollection, _
                                         ByVal blnDoTrackSetting As Boolean, _
                                         ByVal objDeviceInfo As CAuthDeviceSetting)
@@ -494,7 +494,7 @@ Namespace Utility
         ''' set. Rows are matched by index, so they must keep the positions they had in the original
         ''' collection.
         ''' </summary>
-        Public Shared Sub AllValidator(ByVal objAuthSetting As CAuthSetting, _
+        Public Shared Sub AllValidator(ByVal objAuthSetting As DataObjectV42.Device.UserAuth.CAuthSetting, _
                                         ByVal objSecurity As CSecurity, _
                                         ByVal objTrackCollection As CTrackInfoCollection, _
                                         ByVal blnDoTrackSetting As Boolean, _
@@ -523,14 +523,14 @@ Namespace Utility
                         InitLimitValue(.Item(intIndex).AuthUserSetting)
                     End If
 
-                    If .Item(intIndex).EditFlag <> Common.CEnumDefine.EEditFlag.DELETE Then
+                    If .Item(intIndex).EditFlag <> Common.CEnumDefine.EEditFlag.Deleted Then
                         If Validator(.Item(intIndex), objSecurity, objAuthSetting, intIndex, objUserCollection, objTrackCollection, blnDoTrackSetting, strErrorResource, objDeviceInfo) = True Then
                             If intIndex > objOriginalUserCollection.Count - 1 Then
-                                .Item(intIndex).EditFlag = Common.CEnumDefine.EEditFlag.INSERT
+                                .Item(intIndex).EditFlag = Common.CEnumDefine.EEditFlag.Appended
                             ElseIf .Item(intIndex).Equals(objOriginalUserCollection.Item(intIndex)) Then
-                                .Item(intIndex).EditFlag = Common.CEnumDefine.EEditFlag.NO_CHG
+                                .Item(intIndex).EditFlag = Common.CEnumDefine.EEditFlag.Registered
                             Else
-                                .Item(intIndex).EditFlag = Common.CEnumDefine.EEditFlag.UPDATE
+                                .Item(intIndex).EditFlag = Common.CEnumDefine.EEditFlag.Modified
                             End If
                         End If
                     End If
@@ -551,7 +551,7 @@ Namespace Utility
         Public Shared Function IsDuplicate(ByVal objUserInfo As CUserInfo, _
                                            ByVal intListIndex As Integer, _
                                            ByVal objUserDataCollection As CUserInfoCollection, _
-                                           ByVal objAuthSetting As CAuthSetting) As Boolean
+                                           ByVal objAuthSetting As DataObjectV42.Device.UserAuth.CAuthSetting) As Boolean
 
             Dim intIndex As Integer
             Dim blnIsDuplicate As Boolean
@@ -797,7 +797,7 @@ Namespace Utility
 
                 ' Every row is marked INSERT, so flag-based checks such as ImportDataValidator
                 ' treat it as new.
-                objUserAuthDataCollection.Item(intFrom).EditFlag = Common.CEnumDefine.EEditFlag.INSERT
+                objUserAuthDataCollection.Item(intFrom).EditFlag = Common.CEnumDefine.EEditFlag.Appended
 
                 InitReferGroupList(objUserAuthDataCollection.Item(intFrom))
 
@@ -1383,7 +1383,7 @@ Namespace Utility
         Public Shared Function IsDuplicate_IcCard(ByVal objUserInfo As CUserInfo, _
                                            ByVal intListIndex As Integer, _
                                            ByVal objUserDataCollection As CUserInfoCollection, _
-                                           ByVal objAuthSetting As CAuthSetting) As Boolean
+                                           ByVal objAuthSetting As DataObjectV42.Device.UserAuth.CAuthSetting) As Boolean
             ' Compares against rows that use card authentication, are not deleted, hold a
             ' non-empty ID and are not the row at intListIndex. Card ID and card type must both
             ' match. An intListIndex of -1 excludes no row, since indexes start at 0.

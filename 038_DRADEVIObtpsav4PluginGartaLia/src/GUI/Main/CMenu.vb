@@ -783,7 +783,7 @@ Namespace GUI.Main
                     End Try
 
                 ' FCFCampusCardの場合
-                Case psa.v4.DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FCFCampusCard
+                Case psa.v4.DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                     Dim objPlugin As New bt.Library.UserAuth.CFcfCampusCardPlugin
                     Try
                         If objPlugin.IsInstalled Then
@@ -796,7 +796,7 @@ Namespace GUI.Main
                     End Try
 
                 ' FCFGenericCardの場合
-                Case psa.v4.DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FCFGenericCard
+                Case psa.v4.DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                     Dim objPlugin As New bt.Library.UserAuth.CFcfGenericCardPlugin
                     Try
                         If objPlugin.IsInstalled Then
@@ -848,7 +848,7 @@ Namespace GUI.Main
                     End Try
 
                 ' PIDモードのMifareの場合
-                Case psa.v4.DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PIDModeOfMifare
+                Case psa.v4.DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                     Dim objPlugin As New bt.Library.UserAuth.CMifarePidCardPlugin
                     Try
                         ' Reading IsInstalled through CPidCardSuper binds to that class's member.
@@ -863,7 +863,7 @@ Namespace GUI.Main
                     End Try
 
                 ' PIDモードのLegicの場合
-                Case psa.v4.DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PIDModeOfLegic
+                Case psa.v4.DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                     Dim objPlugin As New bt.Library.UserAuth.CLegicPidCardPlugin
                     Try
                         If DirectCast(objPlugin, bt.Library.UserAuth.CPidCardSuper).IsInstalled Then

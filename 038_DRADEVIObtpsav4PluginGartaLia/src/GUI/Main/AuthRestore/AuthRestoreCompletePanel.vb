@@ -63,15 +63,15 @@ Public Class AuthRestoreCompletePanel
             If Me.m_AuthRestoreSetting.EndWithSuccess() = False Then
                 ' These return codes hide the log button on failure; any other code shows it.
                 Select Case Me.m_AuthRestoreSetting.LastErrorInfo
-                    Case SDK_AUTH_RETURN_CODE.INVALID_FUNCTION_KEY
+                    Case SdkLibV42.ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHDATA
                         Me.btnLog_Acs.Visible = False
-                    Case SDK_AUTH_RETURN_CODE.SCSI_ERROR
+                    Case SdkLibV42.ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHSERVER
                         Me.btnLog_Acs.Visible = False
-                    Case SDK_AUTH_RETURN_CODE.COMMUNICATION_ERROR
+                    Case SdkLibV42.ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE
                         Me.btnLog_Acs.Visible = False
-                    Case SDK_AUTH_RETURN_CODE.CANCEL_PROCESSING
+                    Case SdkLibV42.ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_SECURITY_MODE
                         Me.btnLog_Acs.Visible = False
-                    Case SDK_AUTH_RETURN_CODE.SERVICE_NON_COMPLIANCE_ERROR
+                    Case SdkLibV42.ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_MARKETAREA
                         Me.btnLog_Acs.Visible = False
                     Case Else
                         Me.btnLog_Acs.Visible = True

@@ -118,15 +118,15 @@ Public Class AuthRestoreConfirmPanel
         Select Case objAuthSetting.SimpleAuthenticateMode
             Case CAuthSetting.EAuthModeSimple.NONE
                 Return False
-            Case CAuthSetting.EAuthModeSimple.ICC_USER
+            Case CAuthSetting.EAuthModeSimple.TrackAccount
                 Return False
-            Case CAuthSetting.EAuthModeSimple.ICC_USER_AND_ICC_LOCAL
+            Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                 Return False
-            Case CAuthSetting.EAuthModeSimple.ICC_LOCAL
+            Case CAuthSetting.EAuthModeSimple.UserAuth
                 Return True
-            Case CAuthSetting.EAuthModeSimple.EXTERNAL_SERVER
+            Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True
-            Case CAuthSetting.EAuthModeSimple.MFP_FILE
+            Case CAuthSetting.EAuthModeSimple.MiddleServer
                 Return False
             Case Else
                 Return False
@@ -146,15 +146,15 @@ Public Class AuthRestoreConfirmPanel
         Select Case objAuthSetting.SimpleAuthenticateMode
             Case CAuthSetting.EAuthModeSimple.NONE
                 Return False
-            Case CAuthSetting.EAuthModeSimple.ICC_USER
+            Case CAuthSetting.EAuthModeSimple.TrackAccount
                 Return True
-            Case CAuthSetting.EAuthModeSimple.ICC_USER_AND_ICC_LOCAL
+            Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                 Return True
-            Case CAuthSetting.EAuthModeSimple.ICC_LOCAL
+            Case CAuthSetting.EAuthModeSimple.UserAuth
                 Return False
-            Case CAuthSetting.EAuthModeSimple.EXTERNAL_SERVER
+            Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True
-            Case CAuthSetting.EAuthModeSimple.MFP_FILE
+            Case CAuthSetting.EAuthModeSimple.MiddleServer
                 Return False
             Case Else
                 Return False
@@ -203,6 +203,28 @@ Public Class AuthRestoreConfirmPanel
 
 
 
+
+    ''' <summary>
+    ''' Lists what the restore writes: the auth mode, and the count of users and of tracks where
+    ''' the mode uses them.
+    ''' </summary>
+    Private Sub setListView()
+        Dim objAuthentication As CAuthentication = Me.m_AuthRestoreSetting.Device.DeviceData.Authentication
+        Dim intMax, intEntry, intEmpty, intError As Integer
+
+        Me.lstRestoreData.Columns.Add("", 220)
+        Me.lstRestoreData.Columns.Add("", 320)
+        Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("ListColumn_AuthModeSetting", "", ""), CWizardResource.GetAuthModeDisplayExpression(objAuthentication.AuthSetting)}))
+        If Me.IsAuthSettingNone(objAuthentication.AuthSetting) Then Return
+        If Me.DoUserSetting(objAuthentication.AuthSetting) Then
+            Utility.CUser.DataCount(objAuthentication, intMax, intEntry, intEmpty, intError)
+            Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("GUI.Main.AuthRestore.UserCount", "", ""), intEntry.ToString()}))
+        End If
+        If Me.DoTrackSetting(objAuthentication.AuthSetting) Then
+            Utility.CTrack.DataCount(objAuthentication, intMax, intEntry, intEmpty, intError)
+            Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("GUI.Main.AuthRestore.TrackCount", "", ""), intEntry.ToString()}))
+        End If
+    End Sub
 
 End Class
 End Namespace

@@ -35,7 +35,7 @@ Public Class AuthRestoreControl
     ''' <param name="_CanUseAuthDevice">認証装置使用可否</param>
     ''' <remarks></remarks>
     Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, _
-                   ByVal _Device As CDevice, _
+                   ByVal _Device As DataObjectV42.CDevice, _
                    ByVal _Parent As Form, _
                    ByVal _LogFolderPath As String, _
                    ByVal _DataFolderPath As String, _
@@ -102,7 +102,7 @@ Public Class AuthRestoreControl
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public ReadOnly Property ResultDevice() As CDevice
+    Public ReadOnly Property ResultDevice() As DataObjectV42.CDevice
         Get
             ' Before Execute this is the device passed to the constructor.
             Return m_AuthRestoreSetting.Device

@@ -11,24 +11,24 @@ Namespace GUI.Main.AuthRestore
         ''' </summary>
         ''' <param name="objAuthSetting">Thong tin Auth</param>
         ''' <returns>Xau mo ta</returns>
-        Public Shared Function GetAuthModeDisplayExpression(ByVal objAuthSetting As CAuthSetting) As String
+        Public Shared Function GetAuthModeDisplayExpression(ByVal objAuthSetting As UserAuth.CAuthSetting) As String
             Select Case objAuthSetting.SimpleAuthenticateMode
-                Case CAuthSetting.EAuthModeSimple.None
+                Case UserAuth.CAuthSetting.EAuthModeSimple.None
                     Return CResource.GetResource("AuthModeSimple_None")
 
-                Case CAuthSetting.EAuthModeSimple.TrackAccount
+                Case UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                     Return CResource.GetResource("AuthModeSimple_TrackAccount")
 
-                Case CAuthSetting.EAuthModeSimple.TrackPAsswordOnly
+                Case UserAuth.CAuthSetting.EAuthModeSimple.TrackPAsswordOnly
                     Return CResource.GetResource("AuthModeSimple_TrackPasswordOnly")
 
-                Case CAuthSetting.EAuthModeSimple.UserAuth
+                Case UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     Return CResource.GetResource("AuthModeSimple_UserAuth")
 
-                Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
+                Case UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return CResource.GetResource("AuthModeSimple_UserAuthAndTrack")
 
-                Case CAuthSetting.EAuthModeSimple.BiometryUserAuth
+                Case UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
                     Return ""
 
                 Case Else

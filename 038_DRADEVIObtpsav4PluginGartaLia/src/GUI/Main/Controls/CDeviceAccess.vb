@@ -90,14 +90,14 @@ Namespace GUI.Main.Controls
                     With .ImportLimitSetting
                         ' The row window set below is used with NoDef. The track import uses Def
                         ' and LimitMaxRowCount instead.
-                        .Limit = DeviceImportLib.Constant.Fixed.ELimit.NoDef
+                        .Limit = DeviceImportLib.Constant.Fixed.ELimit.LIMIT_NO
                         .ListStartRowCount = intListStartRowCount
                         .ListSelectRowCount = intListSelectRowCount
                     End With
                     ' --------------------------------------------------
                     ' 設定項目：インポート対象項目選択
                     ' --------------------------------------------------
-                    .ImportItem = DeviceImportLib.Constant.Fixed.EImportItem.AddressBook
+                    .ImportItem = DeviceImportLib.Constant.Fixed.EImportItem.ABBR
                     ' --------------------------------------------------
                     ' 設定項目：アドレス帳インポート対象条件設定
                     ' --------------------------------------------------
@@ -140,10 +140,10 @@ Namespace GUI.Main.Controls
                         Select Case DeviceImport.Result.LimitListSelect
                             ' Next merges with a select row of 0, Insert merges at the caller's
                             ' intSelectRow, and any other result keeps the initial 0.
-                            Case DeviceImportLib.Constant.Fixed.ELimitListSelect.Next
+                            Case DeviceImportLib.Constant.Fixed.ELimitListSelect.START_ROW
                                 '次行取込の場合
                                 abbrSelect = 0
-                            Case DeviceImportLib.Constant.Fixed.ELimitListSelect.Insert
+                            Case DeviceImportLib.Constant.Fixed.ELimitListSelect.SELECT_ROW
                                 abbrSelect = intSelectRow
                         End Select
                         ' The merge writes into the target device's AbbrCollection in place. A
@@ -157,7 +157,7 @@ Namespace GUI.Main.Controls
                             ' message as NG.
                             strErrMsgCode = "Message_FailedDataLoad"
                         End If
-                    Case DeviceImportLib.Constant.Fixed.EStatus.NG
+                    Case DeviceImportLib.Constant.Fixed.EStatus.NONE
                         strErrMsgCode = "Message_FailedDataLoad"
                     Case DeviceImportLib.Constant.Fixed.EStatus.Cancel
                         strErrMsgCode = "Message_CancelDataLoad"
@@ -193,7 +193,7 @@ Namespace GUI.Main.Controls
                     ' ※注意：必須設定項目
                     ' --------------------------------------------------
                     With .ImportLimitSetting
-                        .Limit = DeviceImportLib.Constant.Fixed.ELimit.Def
+                        .Limit = DeviceImportLib.Constant.Fixed.ELimit.LIMIT_YES
                         ' Unlike the address book, which passes a start row and count with NoDef,
                         ' the track import uses Def and takes its maximum row count from the
                         ' target's empty track count.
@@ -245,7 +245,7 @@ Namespace GUI.Main.Controls
                             strErrMsgCode = "Message_FailedDataLoad"
                         End If
 
-                    Case DeviceImportLib.Constant.Fixed.EStatus.NG
+                    Case DeviceImportLib.Constant.Fixed.EStatus.NONE
                         strErrMsgCode = "Message_FailedDataLoad"
                     Case DeviceImportLib.Constant.Fixed.EStatus.Cancel
                         strErrMsgCode = "Message_CancelDataLoad"

@@ -15,7 +15,7 @@ Public Class FFaxOptionSetting
     '送信モード
     Private mySendMode As SendModeType = SendModeType.Fax
     '機種タイプ
-    Private myDeviceType As TargetModelType = TargetModelType.Mono
+    Private myDeviceType As TargetModelType = TargetModelType.Monochrome
 
 #Region "コンストラクタ/デストラクタ"
 
@@ -180,7 +180,7 @@ Public Class FFaxOptionSetting
         If Me.rdoDeviceTypeColor_Acs.Checked Then
             myDeviceType = TargetModelType.Color
         Else
-            myDeviceType = TargetModelType.Mono
+            myDeviceType = TargetModelType.Monochrome
         End If
 
     End Sub

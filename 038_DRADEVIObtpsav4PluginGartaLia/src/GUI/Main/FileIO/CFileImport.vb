@@ -99,7 +99,7 @@ Namespace GUI.Main.FileIO
             For Each abbr As Device.Address.CAbbr In importDev.DeviceData.Address.AbbrCollection
                 ' Box-mode entries get a fresh CBoxMode with an empty BoxID, so the box settings
                 ' from the file are not carried over.
-                If abbr.WhatIsMySendMode() = Device.Common.CEnumDefine.SendModeType.BoxMode Then
+                If abbr.WhatIsMySendMode() = Device.Common.CEnumDefine.SendModeType.Box Then
                     abbr.SendConfiguration.AddressInfo.BoxMode = New Device.Address.Parameter.CBoxMode
                     abbr.SendConfiguration.AddressInfo.BoxMode.BoxID = ""
                 End If
@@ -107,7 +107,7 @@ Namespace GUI.Main.FileIO
             For Each prgKey As Device.Address.CProgramKey In importDev.DeviceData.Address.ProgramKeyCollection
                 ' Program keys in box mode are handled the same way as the abbreviations above:
                 ' the file's BoxID is dropped.
-                If prgKey.WhatIsMySendMode() = Device.Common.CEnumDefine.SendModeType.BoxMode Then
+                If prgKey.WhatIsMySendMode() = Device.Common.CEnumDefine.SendModeType.Box Then
                     prgKey.SendConfiguration.AddressInfo.BoxMode = New Device.Address.Parameter.CBoxMode
                     prgKey.SendConfiguration.AddressInfo.BoxMode.BoxID = ""
                 End If
@@ -200,7 +200,7 @@ Namespace GUI.Main.FileIO
 
                 ' A file whose authentication mode is NewKMAS is always rejected as an option
                 ' conflict, whatever mode the current device uses.
-                If (importDev.DeviceDataB02.Authentication.AuthSetting.AuthenticateMode = Device.UserAuth.CAuthSetting.EAuthMode.NewKMAS) Then
+                If (importDev.DeviceDataB02.Authentication.AuthSetting.AuthenticateMode = Device.UserAuth.CAuthSetting.EAuthMode.MiddleServer) Then
                     blnIsSameDevice = False
                     bOptionConflict = True
                 End If
@@ -279,7 +279,7 @@ Namespace GUI.Main.FileIO
                 ' This runs in two passes. The first pass changes flags in DeviceData. The second
                 ' replaces every B02 entry with a blank one and then copies B02 to B01, so B01
                 ' must not be taken before the blanking loops finish.
-                If (_Device.DeviceData.Address.AbbrCollection(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Added) Then
+                If (_Device.DeviceData.Address.AbbrCollection(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended) Then
                     ' Entries loaded as Added become Modified; entries with any other flag are
                     ' left as they are.
                     _Device.DeviceData.Address.AbbrCollection(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
@@ -287,43 +287,43 @@ Namespace GUI.Main.FileIO
             Next
             '   アドレス帳:Group
             For i As Integer = 0 To _Device.DeviceData.Address.GroupAbbrCollection.Count - 1
-                If (_Device.DeviceData.Address.GroupAbbrCollection(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Added) Then
+                If (_Device.DeviceData.Address.GroupAbbrCollection(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended) Then
                     _Device.DeviceData.Address.GroupAbbrCollection(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
             '   アドレス帳:Program Key
             For i As Integer = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1
-                If (_Device.DeviceData.Address.ProgramKeyCollection(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Added) Then
+                If (_Device.DeviceData.Address.ProgramKeyCollection(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended) Then
                     _Device.DeviceData.Address.ProgramKeyCollection(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
             '   アドレス帳:ProgramPageName
             For i As Integer = 0 To _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Count - 1
-                If (_Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Added) Then
+                If (_Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended) Then
                     _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
             '   サブジェクト設定
             For i As Integer = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Count - 1
-                If (_Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Added) Then
+                If (_Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended) Then
                     _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
             '   本文設定
             For i As Integer = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Count - 1
-                If (_Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Added) Then
+                If (_Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended) Then
                     _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
             '   Prefix設定
             For i As Integer = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Count - 1
-                If (_Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Added) Then
+                If (_Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended) Then
                     _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
             '   Suffix設定
             For i As Integer = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Count - 1
-                If (_Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Added) Then
+                If (_Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended) Then
                     _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
@@ -335,42 +335,42 @@ Namespace GUI.Main.FileIO
                 ' stays the same. Slot i in DeviceData is then compared against a blank slot i, so
                 ' every imported entry shows up as a change.
                 _Device.DeviceDataB02.Address.AbbrCollection(i) = New Device.Address.CAbbr
-                _Device.DeviceDataB02.Address.AbbrCollection(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Non
+                _Device.DeviceDataB02.Address.AbbrCollection(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
             Next
             ' アドレス帳:Group
             For i As Integer = 0 To _Device.DeviceDataB02.Address.GroupAbbrCollection.Count - 1
                 _Device.DeviceDataB02.Address.GroupAbbrCollection(i) = New Device.Address.CGroupAbbr
-                _Device.DeviceDataB02.Address.GroupAbbrCollection(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Non
+                _Device.DeviceDataB02.Address.GroupAbbrCollection(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
             Next
             ' アドレス帳:Program Key
             For i As Integer = 0 To _Device.DeviceDataB02.Address.ProgramKeyCollection.Count - 1
                 _Device.DeviceDataB02.Address.ProgramKeyCollection(i) = New Device.Address.CProgramKey
-                _Device.DeviceDataB02.Address.ProgramKeyCollection(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Non
+                _Device.DeviceDataB02.Address.ProgramKeyCollection(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
             Next
             ' アドレス帳:ProgramPageName
             For i As Integer = 0 To _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList.Count - 1
                 _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList(i) = New Device.Address.Parameter.CProgramPageName
-                _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Non
+                _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
             Next
             '   サブジェクト設定
             For i As Integer = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(i) = New Device.AdminSetting.Permanent.Parameter.CSubjectSetting
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Non
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
             Next
             '   本文設定
             For i As Integer = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(i) = New Device.AdminSetting.Permanent.Parameter.CContentSetting
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Non
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
             Next
             '   Prefix設定
             For i As Integer = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(i) = New Device.AdminSetting.Permanent.Parameter.CPrefixSetting
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Non
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
             Next
             '   Suffix設定
             For i As Integer = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(i) = New Device.AdminSetting.Permanent.Parameter.CSuffixSetting
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Non
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
             Next
 
             ' 上記まで操作したものをB01にコピー

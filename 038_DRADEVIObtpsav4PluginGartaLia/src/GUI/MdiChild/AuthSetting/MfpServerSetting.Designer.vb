@@ -1,6 +1,6 @@
 Namespace GUI.MdiChild.AuthSetting
 Partial Class MfpServerSetting
-    Inherits DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.MdiChild.AueFuncGroupSetting.AbstractMfpView
+    Inherits DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.MdiChild.AbstractMfpView
 
     'UserControl はコンポーネント一覧をクリーンアップするために dispose をオーバーライドします。
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

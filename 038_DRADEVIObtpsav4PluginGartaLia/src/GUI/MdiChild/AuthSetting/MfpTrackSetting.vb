@@ -105,7 +105,7 @@ Namespace GUI.MdiChild.AuthSetting
                 Case 5 '宛先色(E)
                     Return m_ParameterInfo.GetFunctionEnabled(objTrackInfo.TrackSetting.ColorSend.IsSend)
                 Case 6   '総カウンタ 制限 
-                    Return m_ParameterInfo.GetCounterLimit(objTrackInfo.TrackSetting.TotalPrint.IsLimitOn, objTrackInfo.TrackSetting.TotalPrint.Limit, objTrackInfo.TrackCounter.TotalCounter)
+                    Return m_ParameterInfo.GetCounterLimit(objTrackInfo.TrackSetting.TotalPrint.IsLimitOn, objTrackInfo.TrackSetting.TotalPrint.Limit, objTrackInfo.TrackCounter.TotalCounter(False))
                 Case 7 '印刷枚数（カラー）
                     ' The colour and black-and-white counters depend on the UserAndTrack
                     ' authentication setting.
@@ -317,7 +317,7 @@ Namespace GUI.MdiChild.AuthSetting
                 objTrackInfo.IsDisplayValue = False
                 ' The entry is eEmpty while the dialog is open. It becomes eAdd only on OK, and a
                 ' Cancel leaves the collection unchanged.
-                objTrackInfo.EditFlag = CEnumDefine.EEditFlag.eEmpty
+                objTrackInfo.EditFlag = CEnumDefine.EEditFlag.NotRegistered
 
                 With objEdit
                     Dim blnResult As Boolean
@@ -335,7 +335,7 @@ Namespace GUI.MdiChild.AuthSetting
                     If blnResult Then
                         ' 確定
                         With .EditTrackInfo
-                            .EditFlag = CEnumDefine.EEditFlag.eAdd
+                            .EditFlag = CEnumDefine.EEditFlag.Appended
                             .IsDisplayValue = True
                         End With
 
@@ -450,7 +450,7 @@ Namespace GUI.MdiChild.AuthSetting
                                         , objCurrent _
                                         , intIndex, Me.m_DeviceInfo.DeviceData.Authentication.TrackCollection, strErrorName) Then
 
-                    objCurrent.EditFlag = CEnumDefine.EEditFlag.eError
+                    objCurrent.EditFlag = CEnumDefine.EEditFlag.OnError
 
                 Else
 
@@ -462,19 +462,19 @@ Namespace GUI.MdiChild.AuthSetting
 
                         ' リスト件数を超えていれば追加扱い
 
-                        objCurrent.EditFlag = CEnumDefine.EEditFlag.eAdd
+                        objCurrent.EditFlag = CEnumDefine.EEditFlag.Appended
 
                     ElseIf objCurrent.Equals(Me.GetOriginalInfo(intIndex)) Then
 
                         ' 変更なければno modify
 
-                        objCurrent.EditFlag = CEnumDefine.EEditFlag.eNoModify
+                        objCurrent.EditFlag = CEnumDefine.EEditFlag.Registered
 
                     Else
 
                         ' それ以外は更新
 
-                        objCurrent.EditFlag = CEnumDefine.EEditFlag.eModify
+                        objCurrent.EditFlag = CEnumDefine.EEditFlag.Modified
 
                     End If
 
@@ -539,7 +539,7 @@ Namespace GUI.MdiChild.AuthSetting
                         objOriginalInfo = New CTrackInfo
                         objOriginalInfo.SetDefault()
 
-                    ElseIf Me(intIndex).EditFlag = CEnumDefine.EEditFlag.eAdd Then
+                    ElseIf Me(intIndex).EditFlag = CEnumDefine.EEditFlag.Appended Then
                         objOriginalInfo = New CTrackInfo
                         objOriginalInfo.SetDefault()
 
@@ -556,11 +556,11 @@ Namespace GUI.MdiChild.AuthSetting
 
                         ' === データ数チェック ===
                         If intIndex + 1 > Me.GetOriginalCollection.Count Then ' リスト件数を超えていれば追加扱い
-                            .EditTrackInfo.EditFlag = CEnumDefine.EEditFlag.eAdd
+                            .EditTrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended
                         ElseIf .EditTrackInfo.Equals(Me.GetOriginalInfo(intIndex)) Then ' 変更なければno modify
-                            .EditTrackInfo.EditFlag = CEnumDefine.EEditFlag.eNoModify
+                            .EditTrackInfo.EditFlag = CEnumDefine.EEditFlag.Registered
                         Else ' それ以外は更新
-                            .EditTrackInfo.EditFlag = CEnumDefine.EEditFlag.eModify
+                            .EditTrackInfo.EditFlag = CEnumDefine.EEditFlag.Modified
                         End If
                         ' 確定
                         Me(intIndex) = .EditTrackInfo
@@ -673,7 +673,7 @@ Namespace GUI.MdiChild.AuthSetting
                         lstTrack.Items(intObjectIndex).Selected = False
                         lstTrack.Items(intObjectIndex).Remove()
                     Else
-                        .EditFlag = CEnumDefine.EEditFlag.eDelete
+                        .EditFlag = CEnumDefine.EEditFlag.Deleted
                         .TrackSetting.TrackID = osWork
                     End If
 
@@ -742,7 +742,7 @@ Namespace GUI.MdiChild.AuthSetting
         ''' This is indexed by collection position, not row position, and reads and writes the
         ''' working DeviceData collection.
         ''' </summary>
-        Default Private Property GetObject(ByVal intObjectIndex As Integer) As CTrackInfo
+        Default Friend Property GetObject(ByVal intObjectIndex As Integer) As CTrackInfo
             Get
                 Return m_DeviceInfo.DeviceData.Authentication.TrackCollection(intObjectIndex)
             End Get
@@ -858,9 +858,9 @@ Namespace GUI.MdiChild.AuthSetting
             ' 選択アイテムがエラーなら
             For Each lvi As ListViewItem In lstTrack.SelectedItems
                 Select Case Me.GetObject(Me.GetObjectIndex(lvi)).EditFlag
-                    Case CEnumDefine.EEditFlag.eError
+                    Case CEnumDefine.EEditFlag.OnError
                         Return True
-                    Case CEnumDefine.EEditFlag.eErrClone
+                    Case CEnumDefine.EEditFlag.OnError
                         Return True
                 End Select
             Next
@@ -1319,11 +1319,11 @@ Namespace GUI.MdiChild.AuthSetting
                     ' An appended entry gets the new collection count as its TrackID. For example,
                     ' the 12th entry gets "12".
                     strTrackID = m_DeviceInfo.DeviceData.Authentication.TrackCollection.Count.ToString
-                    objEditFlag = CEnumDefine.EEditFlag.eAdd
+                    objEditFlag = CEnumDefine.EEditFlag.Appended
                 Else
                     intNewDataCount = intCollectionIndex
                     strTrackID = m_DeviceInfo.DeviceData.Authentication.TrackCollection(intNewDataCount).TrackSetting.TrackID
-                    objEditFlag = CEnumDefine.EEditFlag.eModify
+                    objEditFlag = CEnumDefine.EEditFlag.Modified
                     m_DeviceInfo.DeviceData.Authentication.TrackCollection(intNewDataCount) = objPasteData(intPasteIndex).Copy
                 End If
                 With m_DeviceInfo.DeviceData.Authentication.TrackCollection(intNewDataCount)
@@ -1339,7 +1339,7 @@ Namespace GUI.MdiChild.AuthSetting
 
                     ' An entry that fails validation is still kept, marked eError, so it shows up
                     ' as an error row.
-                    m_DeviceInfo.DeviceData.Authentication.TrackCollection(intNewDataCount).EditFlag = CEnumDefine.EEditFlag.eError
+                    m_DeviceInfo.DeviceData.Authentication.TrackCollection(intNewDataCount).EditFlag = CEnumDefine.EEditFlag.OnError
 
                 End If
                 ' After an append, intCollectionIndex is -1, so the next search starts again at
@@ -1445,17 +1445,17 @@ Namespace GUI.MdiChild.AuthSetting
                                         ' eNoModify becomes eModify if the user now differs, and
                                         ' eModify returns to eNoModify if the user now matches
                                         ' again. Other flags are left as they are.
-                                        If (.EditFlag = CEnumDefine.EEditFlag.eNoModify) Then
+                                        If (.EditFlag = CEnumDefine.EEditFlag.Registered) Then
                                             If Not objOriginalUser Is Nothing Then
                                                 If Not .Equals(objOriginalUser) Then
-                                                    .EditFlag = CEnumDefine.EEditFlag.eModify
+                                                    .EditFlag = CEnumDefine.EEditFlag.Modified
                                                 End If
                                             End If
                                         Else
-                                            If (.EditFlag = CEnumDefine.EEditFlag.eModify) Then
+                                            If (.EditFlag = CEnumDefine.EEditFlag.Modified) Then
                                                 If Not objOriginalUser Is Nothing Then
                                                     If .Equals(objOriginalUser) Then
-                                                        .EditFlag = CEnumDefine.EEditFlag.eNoModify
+                                                        .EditFlag = CEnumDefine.EEditFlag.Registered
                                                     End If
                                                 End If
                                             End If

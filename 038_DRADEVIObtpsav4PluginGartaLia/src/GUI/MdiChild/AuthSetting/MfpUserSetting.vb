@@ -345,7 +345,7 @@ Public Class MfpUserSetting
                     .UserBoxCount = 0
 
                     If (frm.ShowDialog() = Windows.Forms.DialogResult.OK) Then
-                        .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Add
+                        .EditUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                         .EditUserInfo.IsDisplayValue = True
                         m_DeviceInfo.DeviceData.Authentication.UserCollection.Add(.EditUserInfo)
 
@@ -495,19 +495,19 @@ Public Class MfpUserSetting
                                                    Utility.CUser.IsVisibleTrackSetting(m_DeviceInfo), _
                                           objErrMessage, _
                                                    m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting) Then
-                objUserInfo.EditFlag = CEnumDefine.EEditFlag.Error
+                objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.OnError
             Else
                 ' A collection index past the end of the original collection means the user did
                 ' not exist originally, so it is Add. Otherwise the user is compared with the
                 ' original at the same index. This relies on DeviceData and DeviceDataB02 user
                 ' collections being aligned by position.
                 If (intListIndex + 1) > GetOriginalCollection.Count Then
-                    objUserInfo.EditFlag = CEnumDefine.EEditFlag.Add
+                    objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                 Else
                     If objUserInfo.Equals(GetOriginalInfo(intListIndex)) Then
-                        objUserInfo.EditFlag = CEnumDefine.EEditFlag.None
+                        objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                     Else
-                        objUserInfo.EditFlag = CEnumDefine.EEditFlag.Edit
+                        objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
                 End If
             End If
@@ -606,7 +606,7 @@ Public Class MfpUserSetting
                 originalUser = New CUserInfo()
                 originalUser.SetDefault()
             Else
-                If Me.GetObject(listIndex).EditFlag = CEnumDefine.EEditFlag.Add Then
+                If Me.GetObject(listIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended Then
                     originalUser = New CUserInfo()
                     originalUser.SetDefault()
                 Else
@@ -621,12 +621,12 @@ Public Class MfpUserSetting
 
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                 If (listIndex + 1) > GetOriginalCollection.Count Then
-                    .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Add
+                    .EditUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                 Else
                     If .EditUserInfo.Equals(GetOriginalInfo(listIndex)) Then
-                        .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.None
+                        .EditUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                     Else
-                        .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Edit
+                        .EditUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
                 End If
 
@@ -725,7 +725,7 @@ Public Class MfpUserSetting
                         lstUser.Items(intListIndex).Selected = False
                         lstUser.Items(intListIndex).Remove()
                     Else
-                        editInfo.EditFlag = CEnumDefine.EEditFlag.Delete
+                        editInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
                         editInfo.AuthUserSetting.AuthNo = strNo
                     End If
                 End If
@@ -789,7 +789,7 @@ Public Class MfpUserSetting
     ''' </summary>
     ''' <param name="intObjectIndex">ListViewItemに設定されたユニークなタグ</param>
     ''' <remarks></remarks>
-    Private Default Property GetObject(ByVal intObjectIndex As Integer) As CUserInfo
+    Private Property GetObject(ByVal intObjectIndex As Integer) As CUserInfo
         Get
             Return m_DeviceInfo.DeviceData.Authentication.UserCollection.Item(intObjectIndex)
         End Get
@@ -1284,7 +1284,7 @@ Public Class MfpUserSetting
         ' than 0 exactly when something was selected. For example, with two rows selected the
         ' array is aryIndex(0 To 2) and the positions sit at 1 and 2.
         Dim aryIndex(lstUser.SelectedItems.Count) As Integer
-        Dim objEditFlag As CEnumDefine.EEditFlag
+        Dim objEditFlag As Device.Common.CEnumDefine.EEditFlag
         Dim myPasteIndex As Integer
         Dim errMsg As String = ""
         Dim myPasteLine As Integer
@@ -1322,12 +1322,12 @@ Public Class MfpUserSetting
                     ' example, the 12th user gets "12". An overwritten row keeps the AuthNo of the
                     ' slot it replaces.
                     EntryNo = (m_DeviceInfo.DeviceData.Authentication.UserCollection.Count).ToString
-                    objEditFlag = CEnumDefine.EEditFlag.Add
+                    objEditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                 Else
                     '貼り付け可能行が存在する場合は上書きする
                     myPasteLine = myPasteIndex
                     EntryNo = .Item(myPasteLine).AuthUserSetting.AuthNo
-                    objEditFlag = CEnumDefine.EEditFlag.Edit
+                    objEditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                     .Item(myPasteLine) = objPasteCollection.Item(intLine).Copy
                 End If
                 With .Item(myPasteLine)
@@ -1349,7 +1349,7 @@ Public Class MfpUserSetting
                 ' A user that fails validation is still pasted, but it is flagged Error so it
                 ' shows in the list.
                 If (ret = False) Then
-                    .Item(myPasteLine).EditFlag = CEnumDefine.EEditFlag.Error
+                    .Item(myPasteLine).EditFlag = Device.Common.CEnumDefine.EEditFlag.OnError
                 End If
             End With
             strListIndex = myPasteIndex + 1
@@ -1531,7 +1531,7 @@ Public Class MfpUserSetting
                     '追加したデータも考慮する為。other(Edit, Add, Error)
 
                     If originalinfo IsNot Nothing AndAlso GetOriginalInfo(Me.GetObjectIndex(listviewItem)).Equals(userinfo) = False Then
-                        userinfo.EditFlag = CEnumDefine.EEditFlag.Edit
+                        userinfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
                     Me.GetObject(Me.GetObjectIndex(listviewItem)) = userinfo
 

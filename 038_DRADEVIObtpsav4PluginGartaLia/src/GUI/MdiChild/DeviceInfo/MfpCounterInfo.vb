@@ -103,7 +103,7 @@ Namespace GUI.MdiChild.DeviceInfo
             Dim aryItems As ListViewItem = Me.lstCounter.Items.Add(strResourceGroupName)
             aryItems.SubItems.Add(strTypeName)
             aryItems.SubItems.Add(strParameterName)
-            aryItems.SubItems.Add(CounterInfo.GetByType(DataObjectV42.Device.AdminInfo.Counter.CTotalCounterInfoList.ETotalCounterType2.TotalCounter).ToString)
+            aryItems.SubItems.Add(CounterInfo.GetByType(DataObjectV42.Device.AdminInfo.Counter.CTotalCounterInfoList.ETotalCounterType2.Total).ToString)
 
             aryItems = Me.lstCounter.Items.Add("")
             aryItems.SubItems.Add(Library.CResource.GetResource("Message_Counter_TotalCounter.DuplexTotal", "", ""))

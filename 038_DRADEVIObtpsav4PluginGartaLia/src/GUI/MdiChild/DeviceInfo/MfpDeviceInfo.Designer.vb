@@ -1,6 +1,6 @@
 Namespace GUI.MdiChild.DeviceInfo
 Partial Class MfpDeviceInfo
-    Inherits DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.MdiChild.DeviceInfo.AbstractMfpView
+    Inherits DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.MdiChild.AbstractMfpView
 
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -101,21 +101,21 @@ Namespace GUI.MdiChild.DeviceInfo
             ' Unlisted statuses fall back to 0. Keep this mapping in step with the scanner
             ' overload.
             Select Case currentStatus
-                Case DataObjectV42.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Channeling
+                Case DataObjectV42.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Attention
                     Return 0
-                Case DataObjectV42.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Maintenance
+                Case DataObjectV42.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Caution
                     Return 0
-                Case DataObjectV42.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.ToBeUpate
+                Case DataObjectV42.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Error1
                     Return 2
-                Case DataObjectV42.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Updating
+                Case DataObjectV42.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Error2
                     Return 2
-                Case DataObjectV42.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.UpdateError
+                Case DataObjectV42.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Fatal
                     Return 2
-                Case DataObjectV42.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Available
+                Case DataObjectV42.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.NotReady
                     Return 0
-                Case DataObjectV42.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Deleting
+                Case DataObjectV42.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Ready
                     Return 1
-                Case DataObjectV42.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Add
+                Case DataObjectV42.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Unknown
                     Return 0
                 Case Else
                     Return 0
@@ -131,21 +131,21 @@ Namespace GUI.MdiChild.DeviceInfo
             ' This must return the same indexes as the printer overload for the matching status
             ' names, so both device kinds show the same icon for the same state.
             Select Case currentStatus
-                Case DataObjectV42.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Channeling
+                Case DataObjectV42.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Attention
                     Return 0
-                Case DataObjectV42.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Maintenance
+                Case DataObjectV42.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Caution
                     Return 0
-                Case DataObjectV42.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.ToBeUpate
+                Case DataObjectV42.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Error1
                     Return 2
-                Case DataObjectV42.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Updating
+                Case DataObjectV42.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Error2
                     Return 2
-                Case DataObjectV42.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.UpdateError
+                Case DataObjectV42.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Fatal
                     Return 2
-                Case DataObjectV42.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Available
+                Case DataObjectV42.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.NotReady
                     Return 0
-                Case DataObjectV42.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Deleting
+                Case DataObjectV42.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Ready
                     Return 1
-                Case DataObjectV42.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Add
+                Case DataObjectV42.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Unknown
                     Return 0
                 Case Else
                     Return 0

@@ -299,7 +299,7 @@ Namespace GUI.Setting.Authentication
                                          .TotalPrint.Limit, _
                                          mySettingValueTotal, _
                                          .TotalPrint.LimitValue, _
-                                         objTrackInfo.TrackCounter.TotalCounter, _
+                                         objTrackInfo.TrackCounter.TotalCounter(False), _
                                          myLimitMaxTotal, _
                                          blnSettingOffToOn)
                     End If
@@ -326,8 +326,8 @@ Namespace GUI.Setting.Authentication
                 If blnTmpResultTotal Or blnTmpResultColor Or blnTmpResultBw Then
                     ' Only an unchanged record is promoted to Update. Entry and other flags are
                     ' kept, so a new record is not downgraded.
-                    If .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None Then
-                        .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
+                    If .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                        .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
                 End If
             End With
@@ -380,8 +380,8 @@ Namespace GUI.Setting.Authentication
                     End If
                 End With
                 If blnTmpResultTotal Or blnTmpResultColor Or blnTmpResultBw Then
-                    If .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None Then
-                        .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
+                    If .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                        .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
                 End If
             End With
@@ -437,7 +437,7 @@ Namespace GUI.Setting.Authentication
                     Exit Sub
                 End If
                 '追加の場合には既にカウンタクリア処理が行われている。
-                If .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Entry Then
+                If .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     Exit Sub
                 End If
 
@@ -446,8 +446,8 @@ Namespace GUI.Setting.Authentication
                 .IsExecuteCounterClear = True
 
                 ' A record already marked Update or otherwise keeps its flag.
-                If .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None Then
-                    .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
+                If .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             End With
         End Sub
@@ -457,15 +457,15 @@ Namespace GUI.Setting.Authentication
                     Exit Sub
                 End If
                 '追加の場合には既にカウンタクリア処理が行われている。
-                If .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Entry Then
+                If .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     Exit Sub
                 End If
 
                 .IsExecuteCounterClear = True
 
                 ' Same as the track version: only an unchanged record is promoted to Update.
-                If .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None Then
-                    .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
+                If .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    .EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             End With
         End Sub

@@ -68,35 +68,35 @@ Public Class UCtlIconListAddress
             ' Edit state wins over send mode. An entry with eAdd shows index 0 and one with
             ' eDelete shows index 11, whatever its send mode.
             Select Case .EditFlag
-                Case CEnumDefine.EEditFlag.eAdd
+                Case CEnumDefine.EEditFlag.Appended
                     intImageIndex = IMAGE_INDEX_NO_ENTRY
-                Case CEnumDefine.EEditFlag.eDelete
+                Case CEnumDefine.EEditFlag.Deleted
                     intImageIndex = IMAGE_INDEX_DELETE
                 Case Else
                     Select Case .WhatIsMySendMode
-                        Case CEnumDefine.SendModeType.eEmail
+                        Case CEnumDefine.SendModeType.Email
                             intImageIndex = IMAGE_INDEX_Email
-                        Case CEnumDefine.SendModeType.eFtp
+                        Case CEnumDefine.SendModeType.Ftp
                             intImageIndex = IMAGE_INDEX_Ftp
-                        Case CEnumDefine.SendModeType.eSmb
+                        Case CEnumDefine.SendModeType.Smb
                             intImageIndex = IMAGE_INDEX_Smb
-                        Case CEnumDefine.SendModeType.eFax
+                        Case CEnumDefine.SendModeType.Fax
                             intImageIndex = IMAGE_INDEX_Fax
-                        Case CEnumDefine.SendModeType.eBox
+                        Case CEnumDefine.SendModeType.Box
                             intImageIndex = IMAGE_INDEX_Box
-                        Case CEnumDefine.SendModeType.eIFax
+                        Case CEnumDefine.SendModeType.Ifax
                             intImageIndex = IMAGE_INDEX_Ifax
-                        Case CEnumDefine.SendModeType.eNoEntry
+                        Case CEnumDefine.SendModeType.NotRegistered
                             intImageIndex = IMAGE_INDEX_NO_ENTRY
                         ' Scanner entries share index 0 with empty entries, both here and in the
                         ' program key overload.
-                        Case CEnumDefine.SendModeType.eScanner
+                        Case CEnumDefine.SendModeType.None
                             intImageIndex = IMAGE_INDEX_NO_ENTRY
-                        Case CEnumDefine.SendModeType.eSipFax
+                        Case CEnumDefine.SendModeType.SipFax
                             intImageIndex = IMAGE_INDEX_AbbrSipFax
-                        Case CEnumDefine.SendModeType.eIPAddressFax
+                        Case CEnumDefine.SendModeType.IPAddressFax
                             intImageIndex = IMAGE_INDEX_AbbrIPAddressFax
-                        Case CEnumDefine.SendModeType.eWebDav
+                        Case CEnumDefine.SendModeType.WebDav
                             intImageIndex = IMAGE_INDEX_AbbrWebDav
                         ' Modes with no icon here, such as eAbbr or eGroup, fall back to index 0.
                         Case Else
@@ -121,9 +121,9 @@ Public Class UCtlIconListAddress
         '編集状態を優先する
         With objGroupAbbr
             Select Case .EditFlag
-                Case CEnumDefine.EEditFlag.eAdd
+                Case CEnumDefine.EEditFlag.Appended
                     intImageIndex = IMAGE_INDEX_NO_ENTRY
-                Case CEnumDefine.EEditFlag.eDelete
+                Case CEnumDefine.EEditFlag.Deleted
                     intImageIndex = IMAGE_INDEX_DELETE
                 Case Else
                     ' Every group that is neither added nor deleted shows index 8, whatever it
@@ -149,40 +149,40 @@ Public Class UCtlIconListAddress
             ' Edit state takes precedence here as it does for address entries, and a Nothing key
             ' throws at .EditFlag.
             Select Case .EditFlag
-                Case CEnumDefine.EEditFlag.eAdd
+                Case CEnumDefine.EEditFlag.Appended
                     intImageIndex = IMAGE_INDEX_NO_ENTRY
-                Case CEnumDefine.EEditFlag.eDelete
+                Case CEnumDefine.EEditFlag.Deleted
                     intImageIndex = IMAGE_INDEX_DELETE
                 Case Else
                     Select Case .WhatIsMySendMode
-                        Case CEnumDefine.SendModeType.eEmail
+                        Case CEnumDefine.SendModeType.Email
                             intImageIndex = IMAGE_INDEX_Email
-                        Case CEnumDefine.SendModeType.eFtp
+                        Case CEnumDefine.SendModeType.Ftp
                             intImageIndex = IMAGE_INDEX_Ftp
-                        Case CEnumDefine.SendModeType.eSmb
+                        Case CEnumDefine.SendModeType.Smb
                             intImageIndex = IMAGE_INDEX_Smb
-                        Case CEnumDefine.SendModeType.eFax
+                        Case CEnumDefine.SendModeType.Fax
                             intImageIndex = IMAGE_INDEX_Fax
-                        Case CEnumDefine.SendModeType.eBox
+                        Case CEnumDefine.SendModeType.Box
                             intImageIndex = IMAGE_INDEX_Box
-                        Case CEnumDefine.SendModeType.eIFax
+                        Case CEnumDefine.SendModeType.Ifax
                             intImageIndex = IMAGE_INDEX_Ifax
-                        Case CEnumDefine.SendModeType.eNoEntry
+                        Case CEnumDefine.SendModeType.NotRegistered
                             ' Unlike an address entry, an empty program key gets its own icon, 16,
                             ' not 0.
                             intImageIndex = IMAGE_INDEX_ProgramNO_ENTRY
-                        Case CEnumDefine.SendModeType.eScanner
+                        Case CEnumDefine.SendModeType.None
                             intImageIndex = IMAGE_INDEX_NO_ENTRY
-                        Case CEnumDefine.SendModeType.eSipFax
+                        Case CEnumDefine.SendModeType.SipFax
                             intImageIndex = IMAGE_INDEX_ProgramSipFax
-                        Case CEnumDefine.SendModeType.eIPAddressFax
+                        Case CEnumDefine.SendModeType.IPAddressFax
                             intImageIndex = IMAGE_INDEX_ProgramIPAddressFax
                         ' Only program keys map eAbbr and eGroup to icons, 18 and 17.
-                        Case CEnumDefine.SendModeType.eAbbr
+                        Case CEnumDefine.SendModeType.Abbr
                             intImageIndex = IMAGE_INDEX_ProgramAbbr
-                        Case CEnumDefine.SendModeType.eGroup
+                        Case CEnumDefine.SendModeType.GroupAbbr
                             intImageIndex = IMAGE_INDEX_ProgramGroup
-                        Case CEnumDefine.SendModeType.eWebDav
+                        Case CEnumDefine.SendModeType.WebDav
                             intImageIndex = IMAGE_INDEX_ProgramWebDav
                         Case Else
                             intImageIndex = IMAGE_INDEX_NO_ENTRY

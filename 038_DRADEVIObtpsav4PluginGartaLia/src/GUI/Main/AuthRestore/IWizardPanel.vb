@@ -1,0 +1,14 @@
+Namespace GUI.Main.AuthRestore
+    ''' <summary>
+    ''' A page of the auth restore wizard (AuthRestoreWizard): the captions and the state of its
+    ''' Next and Cancel buttons.
+    ''' </summary>
+    Public Interface IWizardPanel
+        Event OnNextEvent(ByVal Sender As System.Object, ByVal e As System.EventArgs)
+        ReadOnly Property CaptionNext() As String
+        ReadOnly Property CaptionCancel() As String
+        ReadOnly Property EnableNext() As Boolean
+        ReadOnly Property EnableBack() As Boolean
+        ReadOnly Property EnableCancel() As Boolean
+    End Interface
+End Namespace

@@ -1,0 +1,90 @@
+Imports System.IO
+
+Namespace Library
+    ''' <summary>
+    '''  Read Resource from File and Convert
+    ''' </summary>
+    Public Class CResource
+
+#Region "Constant"
+
+        ''' <summary>
+        ''' Keys without this prefix get it added, and then dots become underscores. For example,
+        ''' "Message_ExitSystem" is looked up as
+        ''' "DRADEVIO_bt_psa_v4_Plugin_GartaLia_Message_ExitSystem".
+        ''' </summary>
+        Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.Plugin.GartaLia."
+        Private Const DefaultPath As String = "C:\Temp\Log.txt"
+
+#End Region
+
+        ''' <summary>
+        ''' Get Resource from library file
+        ''' </summary>
+        ''' <param name="strResourceCode">Resource Key Value</param>
+        ''' <param name="sTag">inline param del </param>
+        ''' <param name="tText">inline param value</param>
+        Public Shared Function GetResource(ByVal strResourceCode As String, Optional ByVal sTag As String = "", Optional ByVal tText As String = "") As [String]
+            ' Reading the Resource
+            Dim msResource As [String] = ""
+
+            ' Any exception is swallowed. The method then returns whatever msResource held: the
+            ' prefixed key if the lookup itself threw.
+            Try
+                ' InStr is 1-based and returns 0 only when the prefix appears nowhere in the key.
+                ' A key that contains it anywhere is left unchanged.
+                If InStr(strResourceCode, DEFAULT_NAMESPACE) = 0 Then strResourceCode = DEFAULT_NAMESPACE & strResourceCode
+                msResource = strResourceCode
+                ' Return the text from the resource file.
+                msResource = My.Resources.ResourceManager.GetString(getNormalizedNamespace(strResourceCode))
+                If strResourceCode = msResource OrElse msResource Is Nothing OrElse msResource = "" Then
+                    ' log resource keys without text
+                    ApendLog(strResourceCode & "," & sTag & "," & tText)
+                End If
+                ' A value made of a single carriage return is treated as empty text. Len(Nothing)
+                ' is 0, so Nothing passes through unchanged.
+                If Len(msResource) = 1 AndAlso Asc(Left(msResource, 1)) = 13 Then
+                    msResource = ""
+                End If
+            Catch ex As Exception
+            End Try
+            Return msResource
+        End Function
+
+        Public Shared Function GetResource_Japanese(ByVal strResourceCode As String) As [String]
+            Return strResourceCode
+        End Function
+
+        ''' <summary>
+        ''' Create Log file
+        ''' </summary>
+        ''' <param name="strFilePath">Log file path</param>
+        Public Shared Function CreateLogFile(Optional ByVal strFilePath As String = "") As Boolean
+            Return True
+        End Function
+
+        ''' <summary>
+        ''' Write Log file
+        ''' </summary>
+        ''' <param name="strMessage">Message</param>
+        ''' <param name="strFilePath">Log file path</param>
+        Public Shared Function ApendLog(ByVal strMessage As String, Optional ByVal strFilePath As String = "") As Boolean
+            Return True
+        End Function
+
+        ''' <summary>
+        ''' the underscores get "normalized" by vb.NET
+        ''' in the .resx file, replace all "." with "_"
+        ''' </summary>
+        ''' <param name="target"></param>
+        ''' <returns></returns>
+        Private Shared Function getNormalizedNamespace(target As String) As String
+            ' Nothing becomes "", so the lookup runs on an empty name instead of throwing here.
+            If target Is Nothing Then
+                Return ""
+            End If
+            Return target.Replace(".", "_")
+        End Function
+
+    End Class
+End Namespace
