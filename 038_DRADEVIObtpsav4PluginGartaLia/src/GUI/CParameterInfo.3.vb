@@ -255,6 +255,8 @@ Namespace GUI
             ' Every later array is sized from this one. Keep this assignment ahead of the ReDim
             ' statements.
             FunctionValueArray = FunctionValueArrayBuf
+            ReDim myIsErrorNode(UBound(FunctionValueArray))
+            ReDim myIsEditedNode(UBound(FunctionValueArray))
 
             'メニュー表示文言作成
             ReDim FunctionStringArray(UBound(FunctionValueArray))

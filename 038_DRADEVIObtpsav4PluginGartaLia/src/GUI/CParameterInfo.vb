@@ -165,27 +165,27 @@ Namespace GUI
         ''' <summary>
         ''' 編集モードの文字列
         ''' </summary>
-        Private myEditModeString() As String
+        Private myEditModeString(6) As String
 
         ''' <summary>
         ''' 送信モードの文字列
         ''' </summary>
-        Private mySendModeString() As String
+        Private mySendModeString(13) As String
 
         ''' <summary>
         ''' 送信宛先種別の文字列
         ''' </summary>
-        Private mySendGroupString() As String
+        Private mySendGroupString(2) As String
 
         ''' <summary>
         ''' 機種名の文字列
         ''' </summary>
-        Private myTargetModelString() As String
+        Private myTargetModelString(1) As String
 
         ''' <summary>
         ''' ユーザー情報、アドレス情報で使用する検索KEYの文字列
         ''' </summary>
-        Private mySearchKey() As String
+        Private mySearchKey(20) As String
 
         ''' <summary>
         ''' 送信構成色の文字列
@@ -195,7 +195,7 @@ Namespace GUI
         ''' <summary>
         ''' Serverタイプの文字列
         ''' </summary>
-        Private myServerType() As String
+        Private myServerType(5) As String
 
         ''' <summary>
         ''' 有効・無効の文字列(TrackSetting/FaxSetting用)
@@ -421,7 +421,7 @@ Namespace GUI
         ''' <summary>
         ''' 曜日ボックスの文字列を入れる変数
         ''' </summary>
-        Private myWeekDayName As String()
+        Private myWeekDayName(6) As String
         Private myRunSettingColumn As CListView.CListColumnCollection
 
         ''' <summary>

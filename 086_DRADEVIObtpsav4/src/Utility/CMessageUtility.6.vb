@@ -142,7 +142,7 @@ Namespace Utility
                 ' Abbr is replaced by the new object, not filled, so the caller's earlier instance
                 ' is not changed.
                 Abbr = CType(objObject, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.CAbbr)
-                Abbr.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                Abbr.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                 Return True
             Else
                 Return False
@@ -175,7 +175,7 @@ Namespace Utility
 
             If objObject IsNot Nothing Then
                 GroupAbbr = CType(objObject, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.CGroupAbbr)
-                GroupAbbr.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                GroupAbbr.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                 Return True
             Else
                 Return False
@@ -230,7 +230,7 @@ Namespace Utility
                     End With
                 End If
 
-                ProgramKey.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                ProgramKey.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                 Return True
             Else
                 Return False
@@ -274,14 +274,14 @@ Namespace Utility
 
             If objObject IsNot Nothing Then
                 AuthSetting = CType(objObject, DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.CAuthSetting)
-                AuthSetting.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                AuthSetting.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
 
                 ' Only entries with IsEntryInfo get EditFlag All, and the rest keep the flag from
                 ' deserialization. The loop needs AuthMode.ServerSetting and its list to be
                 ' present.
                 For i As Integer = 0 To AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Count - 1
                     If AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(i).IsEntryInfo Then
-                        AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                        AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                     End If
                 Next
 
