@@ -214,4 +214,43 @@ Public Class Plugin038Tests
                      opened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName))
     End Sub
 
+    ''' <summary>Answers a file dialog (Mono's: the file name box is its editable combo box) with a path.</summary>
+    Private Shared Sub TypeFileName(ByVal dialog As Form, ByVal fileName As String)
+        For Each box As ComboBox In Flatten(dialog).OfType(Of ComboBox).Where(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+            box.Text = fileName
+        Next
+    End Sub
+
+    Private Shared Function Flatten(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(Flatten(c)))
+    End Function
+
+    <Fact>
+    Public Sub AddressBookImportedFromABackupFileWithItsKeyAndRefusedWithAWrongKey()
+        Dim plugin As CGartaLia = NewPlugin()
+        Dim view As FDeviceView = Open(plugin)
+        Dim backup As String = Path.Combine(m_Folder, "backup.bin")
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, backup, "backup-key"))
+        Dim abbrView As Form = ShowFunction(view, CGartaLiaTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Find(Of ListView)(abbrView, "lstAbbr").Items(1).Selected = True
+        Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(), Sub(dialog) Find(Of TextBox)(dialog, "txtName").Text = "Service desk")
+
+        ' A wrong key: the file is not read, the window keeps its data.
+        Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_3_0"),
+                                                 Sub(dialog)
+                                                     TypeFileName(dialog, backup)
+                                                     If dialog.Name = "FInputCryptoKey" Then Find(Of TextBox)(dialog, "txtPassword").Text = "wrong"
+                                                 End Sub)
+        Assert.Contains("FInputCryptoKey", asked)
+        Assert.Contains("Service desk", view.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).Select(Function(a) a.Name))
+
+        ' Its key: the address book of the file is the window's again.
+        Answering(Sub() ClickMenu(view, "MenuItem_0_3_0"),
+                  Sub(dialog)
+                      TypeFileName(dialog, backup)
+                      If dialog.Name = "FInputCryptoKey" Then Find(Of TextBox)(dialog, "txtPassword").Text = "backup-key"
+                  End Sub)
+        Assert.Equal({"Sales", "Support", "Accounts"}, view.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).Where(Function(a) a.IsEntry).Select(Function(a) a.Name))
+    End Sub
+
 End Class

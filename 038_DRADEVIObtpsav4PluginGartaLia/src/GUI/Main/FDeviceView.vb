@@ -349,6 +349,43 @@ Namespace GUI.Main
         End Sub
 
         ''' <summary>
+        ''' Imports the address book of a backup file (*.bin, asked with its crypto key) of this
+        ''' device into the window; the import refuses a file it cannot read or of another device.
+        ''' </summary>
+        Private Sub ImportAddressFromFile(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileImportFromFile.Click
+            Dim import As New FileIO.CFileImport(Me)
+            Dim device As DataObjectV42.CDevice = Me.TargetDevice
+            If import.ExecuteImportAddress(device, Me.TargetDeviceManagementInfo, m_Plugin.HelpFolderPath, Now.ToString()) Then
+                Me.TargetDevice = device
+                BuildFunctionTree()
+            ElseIf Not import.UserCancel Then
+                Dim msg As New CMessageBox(m_Plugin.MessageBoxTitle)
+                msg.ShowErrorMsg("Message_FailedFileUnmatchPassword", "")
+            End If
+        End Sub
+
+        ''' <summary>
+        ''' Restores the auth settings of a backup file (*.bin, asked with its crypto key) of this
+        ''' device to the device through the auth restore wizard, and shows what the device holds after it.
+        ''' </summary>
+        Private Sub ImportAuthSettingFromFile(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileImportFromFileAll.Click
+            Dim import As New FileIO.CFileImport(Me)
+            Dim device As DataObjectV42.CDevice = Nothing
+            If Not import.ExecuteImportAuthSetting(device, Me.TargetDevice, Me.TargetDeviceManagementInfo, m_Plugin.HelpFolderPath) Then
+                If Not import.UserCancel Then
+                    Dim msg As New CMessageBox(m_Plugin.MessageBoxTitle)
+                    msg.ShowErrorMsg("Message_FailedFileUnmatchPassword", "")
+                End If
+                Return
+            End If
+            Dim control As New AuthRestore.AuthRestoreControl(Me.TargetDeviceManagementInfo, device, Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath, import.bDeviceConflict, import.CanUseAuthDevice)
+            If Not control.Execute() Then Return
+            Me.TargetDeviceManagementInfo = control.ResultManagementInfo
+            Me.TargetDevice = control.ResultDevice
+            BuildFunctionTree()
+        End Sub
+
+        ''' <summary>
         ''' Restores the auth settings of the window's data to the device (the auth restore wizard)
         ''' and shows what the device holds after it.
         ''' </summary>
