@@ -253,4 +253,37 @@ Public Class Plugin038Tests
         Assert.Equal({"Sales", "Support", "Accounts"}, view.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).Where(Function(a) a.IsEntry).Select(Function(a) a.Name))
     End Sub
 
+    <Fact>
+    Public Sub CertificateLoadedThroughTheSMimeButtonFillsTheEntrysSMimeDataAndAddress()
+        ' The e-mail page of a program key, as the key's editor sets it up: no certificate yet.
+        Dim page As New GUI.Setting.Address.UserControl.UCtlEmail
+        Dim host As New Form With {.Name = "host"}
+        host.Controls.Add(page)
+        m_Views.Add(host)
+        host.Show()
+        page.InitControl(New Define.Objects.Address.Parameter.Abbr.CEmailMode, New Label, New ToolTip, "Plugin038Tests")
+        page.ObjectToGUI(New DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter.CEmailMode, False, True, New DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter.CSMimeSetting, "1", New DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter.CSMimeSetting, Now.ToString())
+        Dim status As Label = Find(Of Label)(page, "lblSMimeStates")
+        Assert.Equal("Unregistered", status.Text)
+
+        ' A file that is no certificate is refused: nothing changes.
+        Dim notACertificate As String = Path.Combine(m_Folder, "note.cer")
+        File.WriteAllText(notACertificate, "not a certificate")
+        Dim asked As List(Of String) = Answering(Sub() Find(Of Button)(page, "btnSMimeLoad_AcsD").PerformClick(), Sub(dialog) TypeFileName(dialog, notACertificate))
+        Assert.Equal(2, asked.Count)
+        Assert.Equal("Unregistered", status.Text)
+
+        ' The certificate (E=lab@example.com): its data is the entry's, its address the destination's.
+        Dim certificate As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "smime.cer")
+        Answering(Sub() Find(Of Button)(page, "btnSMimeLoad_AcsD").PerformClick(), Sub(dialog) TypeFileName(dialog, certificate))
+        Assert.Equal("Registered", status.Text)
+        Dim mode As New DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter.CEmailMode
+        Dim smime As New DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter.CSMimeSetting
+        Dim exists As Boolean
+        page.GUIToObject(mode, smime, exists)
+        Assert.True(exists)
+        Assert.Equal("lab@example.com", mode.ToInfo)
+        Assert.Equal(File.ReadAllBytes(certificate), smime.CertData)
+    End Sub
+
 End Class

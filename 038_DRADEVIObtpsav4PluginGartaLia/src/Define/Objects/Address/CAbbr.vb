@@ -14,6 +14,8 @@ Namespace Define.Objects.Address
 
         Public Class CAddressInfo
             Public Property FtpServerMode() As New CFtpServerMode
+            Public Property EmailMode() As New Parameter.Abbr.CEmailMode
+            Public Property IfaxMode() As New Parameter.Abbr.CIfaxMode
         End Class
 
         Public Class CFtpServerMode

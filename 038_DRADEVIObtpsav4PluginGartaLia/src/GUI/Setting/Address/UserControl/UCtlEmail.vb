@@ -30,6 +30,10 @@ Partial Public Class UCtlEmail
         '初期化を InitializeComponent() 呼び出しの後に追加します。
         myInit()
 
+        ' The load button is wired here rather than with Handles, so adding a Handles clause to
+        ' btnSMimeLoad_Click would run it twice per click.
+        AddHandler btnSMimeLoad_AcsD.Click, AddressOf btnSMimeLoad_Click
+
     End Sub
 
 #End Region
@@ -122,6 +126,42 @@ Partial Public Class UCtlEmail
         dispSMimeStatus()
     End Sub
 
+
+    ''' <summary>
+    ''' Loads the destination's S/MIME certificate from a file: its data goes into the entry's S/MIME
+    ''' setting, the mail address in its name becomes the destination's address, and the status shows it.
+    ''' A file that is no certificate is refused with Error_SMime_File.
+    ''' </summary>
+    Private Sub btnSMimeLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Using dialog As New OpenFileDialog
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+            Dim certData() As Byte
+            Dim cert As System.Security.Cryptography.X509Certificates.X509Certificate2
+            Try
+                certData = System.IO.File.ReadAllBytes(dialog.FileName)
+                cert = New System.Security.Cryptography.X509Certificates.X509Certificate2(certData)
+            Catch ex As Exception
+                myMessageBox.ShowErrorMsg("Error_SMime_File", "")
+                Return
+            End Try
+            mySmimeSetting.CertData = certData
+            mySmimeSetting.CertSize = certData.Length.ToString()
+            mySmimeSetting.AddressNo = myAdrNo
+            Dim strAddress As String = GetMailAddressFromCertName(cert.Subject)
+            If strAddress <> "" Then txtAddress.Text = strAddress
+        End Using
+        dispSMimeStatus()
+    End Sub
+
+    ''' <summary>
+    ''' Shows whether the destination holds an S/MIME certificate (Registered or Unregistered); only
+    ''' one that it holds can be deleted.
+    ''' </summary>
+    Private Sub dispSMimeStatus()
+        Dim blnExist As Boolean = mySmimeSetting.CertData IsNot Nothing AndAlso mySmimeSetting.CertData.Length > 0
+        lblSMimeStates.Text = CResource.GetResource(If(blnExist, "EditMode_Registered", "EditMode_Unregistered"), "", "")
+        btnSMimeDelete_AcsD.Enabled = blnExist
+    End Sub
 
     Private Sub UCtlEmail_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         myMessageBox = Nothing
