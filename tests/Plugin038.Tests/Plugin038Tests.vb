@@ -286,4 +286,46 @@ Public Class Plugin038Tests
         Assert.Equal(File.ReadAllBytes(certificate), smime.CertData)
     End Sub
 
+    <Fact>
+    Public Sub SpeedDialsOfAnOldDeviceAreAddedToTheFreeNumbersAndWritten()
+        ' The old device (stubs/OldDeviceImport): a PI3502 at 127.0.0.1 whose export holds two entries.
+        Dim oldDevices As String = Path.Combine(m_Folder, "old")
+        Directory.CreateDirectory(Path.Combine(oldDevices, "127.0.0.1"))
+        File.WriteAllText(Path.Combine(oldDevices, "127.0.0.1", "login.txt"), "secret")
+        File.WriteAllText(Path.Combine(oldDevices, "127.0.0.1", "PI3502_Abbr.txt"),
+                          String.Join(vbTab, {"1", "", "old@example.com", "Old office", "", "", "", "", "", "", "", "", "", "", "", "1"}) & vbCrLf &
+                          String.Join(vbTab, {"2", "", "desk@example.com", "Old desk", "", "", "", "", "", "", "", "", "", "", "", "1"}) & vbCrLf)
+        Environment.SetEnvironmentVariable("PSA_OLDDEVICE_DIR", oldDevices)
+        Try
+            Dim view As FDeviceView = Open(NewPlugin())
+            Dim abbrView As Form = ShowFunction(view, CGartaLiaTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+            Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_3_3"),
+                                                     Sub(dialog)
+                                                         Select Case dialog.Name
+                                                             Case "frmSelectDevice"
+                                                                 Find(Of RadioButton)(dialog, "rdoInputIp").Checked = True
+                                                                 Find(Of ComboBox)(dialog, "cmbSelectOLDDevice").SelectedItem = "PI3502"
+                                                                 Find(Of TextBox)(dialog, "txtIPAddr").Text = "127.0.0.1"
+                                                             Case "frmInputPassword"
+                                                                 ' A PsaTextBox, whose Text (Shadows) is its inner box's.
+                                                                 CObj(Assert.Single(dialog.Controls.Find("txtPassWord_Acs", True))).Text = "secret"
+                                                             Case "frmSelectABURecord"
+                                                                 For Each item As ListViewItem In Find(Of ListView)(dialog, "lstRecord").Items
+                                                                     item.Selected = True
+                                                                 Next
+                                                                 Find(Of Button)(dialog, "btnSelect").PerformClick()
+                                                         End Select
+                                                     End Sub)
+            Assert.Equal({"frmSelectDevice", "frmInputPassword", "frmSelectABURecord"}, asked)
+            ' The registered entries stay; the old ones fill the first free numbers, shown as added.
+            Assert.Equal({"Sales", "Support", "Accounts", "Old office", "Old desk"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
+            Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+        Finally
+            Environment.SetEnvironmentVariable("PSA_OLDDEVICE_DIR", Nothing)
+        End Try
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"Sales", "Support", "Accounts", "Old office", "Old desk"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
+    End Sub
+
 End Class
