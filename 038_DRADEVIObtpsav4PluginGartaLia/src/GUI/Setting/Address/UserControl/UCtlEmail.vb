@@ -133,23 +133,40 @@ Partial Public Class UCtlEmail
     ''' A file that is no certificate is refused with Error_SMime_File.
     ''' </summary>
     Private Sub btnSMimeLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Using dialog As New OpenFileDialog
-            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
-            Dim certData() As Byte
-            Dim cert As System.Security.Cryptography.X509Certificates.X509Certificate2
+        Using dlgOpen As New OpenFileDialog
+            dlgOpen.Filter = "Certificate (*.cer;*.crt;*.der)|*.cer;*.crt;*.der|All (*.*)|*.*"
+            If dlgOpen.ShowDialog(Me) <> DialogResult.OK Then
+                Return
+            End If
+
+            Dim x509 As System.Security.Cryptography.X509Certificates.X509Certificate
             Try
-                certData = System.IO.File.ReadAllBytes(dialog.FileName)
-                cert = New System.Security.Cryptography.X509Certificates.X509Certificate2(certData)
+                x509 = New System.Security.Cryptography.X509Certificates.X509Certificate(IO.File.ReadAllBytes(dlgOpen.FileName))
+                If myDevDate IsNot Nothing AndAlso myDevDate <> "" AndAlso CDate(x509.GetExpirationDateString) < CDate(myDevDate) Then
+                    myMessageBox.ShowErrorMsg("Error_SMime_File", "")
+                    Return
+                End If
             Catch ex As Exception
                 myMessageBox.ShowErrorMsg("Error_SMime_File", "")
                 Return
             End Try
-            mySmimeSetting.CertData = certData
-            mySmimeSetting.CertSize = certData.Length.ToString()
-            mySmimeSetting.AddressNo = myAdrNo
-            Dim strAddress As String = GetMailAddressFromCertName(cert.Subject)
-            If strAddress <> "" Then txtAddress.Text = strAddress
+
+            With mySmimeSetting
+                .CertData = x509.GetRawCertData()
+                .CertSize = .CertData.Length.ToString
+                .AddressNo = myAdrNo
+                .AddressType = If(myBlnPrg, "ProgramKey", "Abbr")
+            End With
+
+            Dim strAddress As String = GetMailAddressFromCertName(x509.Subject)
+            If strAddress <> "" AndAlso Me.txtAddress.Enabled Then
+                Me.txtAddress.Text = strAddress
+            End If
         End Using
+
+        '-------------------------------------------------------------------------------
+        '証明書の状態
+        '-------------------------------------------------------------------------------
         dispSMimeStatus()
     End Sub
 
@@ -159,8 +176,13 @@ Partial Public Class UCtlEmail
     ''' </summary>
     Private Sub dispSMimeStatus()
         Dim blnExist As Boolean = mySmimeSetting.CertData IsNot Nothing AndAlso mySmimeSetting.CertData.Length > 0
-        lblSMimeStates.Text = CResource.GetResource(If(blnExist, "EditMode_Registered", "EditMode_Unregistered"), "", "")
-        btnSMimeDelete_AcsD.Enabled = blnExist
+        If blnExist Then
+            Me.lblSMimeStates.Text = CResource.GetResource("EditMode_Registered", "", "")
+        Else
+            Me.lblSMimeStates.Text = CResource.GetResource("EditMode_Unregistered", "", "")
+        End If
+        Me.btnSMimeLoad_AcsD.Enabled = CanChangeSMIME
+        Me.btnSMimeDelete_AcsD.Enabled = CanChangeSMIME AndAlso blnExist
     End Sub
 
     Private Sub UCtlEmail_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
