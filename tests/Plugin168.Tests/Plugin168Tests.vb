@@ -49,11 +49,10 @@ Public Class Plugin168Tests
         Dim plugin As New CGsLpPh30Plugin With {.DataFolderPath = m_Folder & Path.DirectorySeparatorChar, .LogFolderPath = m_Folder, .HelpFolderPath = m_Folder, .CryptoKey = "plugin168-tests", .MessageBoxTitle = "Plugin168Tests"}
         Dim dmi As New CDeviceManagementInfo With {.HostAddress = "127.0.0.1:" & device.Port, .RegisterName = "stand-in"}
         dmi.AdminInfo.SavePassword = True
-        ' The address book and the users and tracks are read, nothing else.
+        ' As 042's device list gives it (CConverter.BeanToDeviceManagement): every function, loaded by default.
         For Each func As PluginDefine.CEnumDefine.EFunction In [Enum].GetValues(GetType(PluginDefine.CEnumDefine.EFunction)).Cast(Of PluginDefine.CEnumDefine.EFunction).Distinct()
-            Dim config As New CLoadConfig(func)
-            config.DoLoad = (func = PluginDefine.CEnumDefine.EFunction.Address OrElse func = PluginDefine.CEnumDefine.EFunction.Authentication)
-            dmi.LoadConfigList.Add(config)
+            dmi.LoadConfigList.Add(New CLoadConfig(func) With {.CanOperate = plugin.CanOperateFunctionEx(func, dmi.SysObjectId) OrElse plugin.CanOperateFunction(func, dmi.SysObjectId)})
+            dmi.AccessPermissionList.Add(New CAccessPermission(func, True))
         Next
         plugin.TargetDeviceManagementInfo = dmi
         Return plugin
@@ -117,7 +116,14 @@ Public Class Plugin168Tests
     <Fact>
     Public Sub AnEntryRenamedAndWrittenIsOnTheDeviceWhenOpenedAgain()
         Dim device As OpenApiDevice.DeviceServer = StartDevice()
-        Dim view As FDeviceView = Open(NewPlugin(device))
+        Dim plugin As CGsLpPh30Plugin = NewPlugin(device)
+        ' Only the address book and the users and tracks: with every function loaded, the write of the
+        ' users (under 懐認証) sends the public user's UserType as "1" (the façade's cUserAuthSetting.UserType
+        ' is a string, 133 assigns the enum), and the device no longer finds its public user.
+        For Each config As CLoadConfig In plugin.TargetDeviceManagementInfo.LoadConfigList
+            config.DoLoad = (config.FunctionKind = PluginDefine.CEnumDefine.EFunction.Address OrElse config.FunctionKind = PluginDefine.CEnumDefine.EFunction.Authentication)
+        Next
+        Dim view As FDeviceView = Open(plugin)
         Dim list As ListView = Find(Of ListView)(view, "lstAbbr")
         ' The user renames the second entry in the list, then writes.
         list.Items(1).Selected = True

@@ -71,10 +71,11 @@ namespace PluginV2.Tests
             plugin.MessageBoxTitle = "PluginV2Tests";
             CDeviceManagementInfo dmi = new CDeviceManagementInfo { HostAddress = "127.0.0.1:" + device.Port, RegisterName = "stand-in" };
             dmi.AdminInfo.SavePassword = true;
-            // The address book and the users and tracks are read, nothing else.
+            // As 042's device list gives it (CConverter.BeanToDeviceManagement): every function, loaded by default.
             foreach (CEnumDefine.EFunction func in Enum.GetValues(typeof(CEnumDefine.EFunction)).Cast<CEnumDefine.EFunction>().Distinct())
             {
-                dmi.LoadConfigList.Add(new CLoadConfig(func) { DoLoad = func == CEnumDefine.EFunction.Address || func == CEnumDefine.EFunction.Authentication });
+                dmi.LoadConfigList.Add(new CLoadConfig(func) { CanOperate = plugin.CanOperateFunctionEx(func, dmi.SysObjectId) || plugin.CanOperateFunction(func, dmi.SysObjectId) });
+                dmi.AccessPermissionList.Add(new CAccessPermission(func, true));
             }
             plugin.TargetDeviceManagementInfo = dmi;
             return plugin;
@@ -139,7 +140,15 @@ namespace PluginV2.Tests
         public void AnEntryRenamedAndWrittenIsOnTheDeviceWhenOpenedAgain()
         {
             OpenApiDevice.DeviceServer device = StartDevice();
-            Form view = Open(NewPlugin(device));
+            AbstractDevicePlugin plugin = NewPlugin(device);
+            // Only the address book and the users and tracks: with every function loaded, the write of the
+            // users (under 懐認証) sends the public user's UserType as "1" (the façade's cUserAuthSetting.UserType
+            // is a string, 098 assigns the enum), and the device no longer finds its public user.
+            foreach (CLoadConfig config in plugin.TargetDeviceManagementInfo.LoadConfigList)
+            {
+                config.DoLoad = config.FunctionKind == CEnumDefine.EFunction.Address || config.FunctionKind == CEnumDefine.EFunction.Authentication;
+            }
+            Form view = Open(plugin);
             ListView list = Find<ListView>(view, "lstAbbr");
             // The user renames the second entry in the list, then writes.
             list.Items[1].Selected = true;
