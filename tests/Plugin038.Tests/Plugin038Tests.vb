@@ -44,12 +44,10 @@ Public Class Plugin038Tests
     Private Function NewPlugin(Optional ByVal localFileName As String = Nothing) As CGartaLia
         Dim plugin As New CGartaLia With {.DataFolderPath = m_Folder & Path.DirectorySeparatorChar, .LogFolderPath = m_Folder, .HelpFolderPath = m_Folder, .CryptoKey = CryptoKey, .MessageBoxTitle = "Plugin038Tests"}
         Dim dmi As New CDeviceManagementInfo With {.HostAddress = "127.0.0.1:" & m_Device.Port, .RegisterName = "stand-in"}
-        ' The address book and the users and tracks (read under AuthorityGroup in V4.2, written under
-        ' Authentication) are read, nothing else.
+        ' As 042's device list gives it (CConverter.BeanToDeviceManagement): every function, loaded by default.
         For Each func As PluginDefine.CEnumDefine.EFunction In [Enum].GetValues(GetType(PluginDefine.CEnumDefine.EFunction)).Cast(Of PluginDefine.CEnumDefine.EFunction).Distinct()
-            Dim config As New CLoadConfig(func)
-            config.DoLoad = (func = PluginDefine.CEnumDefine.EFunction.AddressBook OrElse func = PluginDefine.CEnumDefine.EFunction.AuthorityGroup OrElse func = PluginDefine.CEnumDefine.EFunction.Authentication)
-            dmi.LoadConfigList.Add(config)
+            dmi.LoadConfigList.Add(New CLoadConfig(func) With {.CanOperate = plugin.CanOperateFunctionEx(func, dmi.SysObjectId) OrElse plugin.CanOperateFunction(func, dmi.SysObjectId)})
+            dmi.AccessPermissionList.Add(New CAccessPermission(func, True))
         Next
         If localFileName IsNot Nothing Then
             dmi.IsLocalFileManagement = True
