@@ -1,12 +1,12 @@
-' Shared by the v4 SdkLibs: SdkLibV322 (107) SdkLibV40 and SdkLibV401 compile this file too, with SDKLIBV322, SDKLIBV40 or SDKLIBV401 defined.
+' Shared by the v4 SdkLibs: SdkLibV322 (107) SdkLibV40, SdkLibV401 and SdkLibV345 compile this file too, with SDKLIBV322, SDKLIBV40, SDKLIBV401 or SDKLIBV345 defined.
 #If SDKLIBV322 Then
 Namespace SdkLibV322.Logger
 #ElseIf SDKLIBV40 Then
 Namespace SdkLibV40.Logger
 #ElseIf SDKLIBV401 Then
 Namespace SdkLibV401.Logger
-#ElseIf SDKLIBV401 Then
-Namespace SdkLibV401.Logger
+#ElseIf SDKLIBV345 Then
+Namespace SdkLibV345.Logger
 #Else
 Namespace SdkLibV34.Logger
 #End If

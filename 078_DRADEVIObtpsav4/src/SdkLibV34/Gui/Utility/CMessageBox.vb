@@ -1,12 +1,12 @@
-' Shared by the v4 SdkLibs: SdkLibV322 (107) SdkLibV40 and SdkLibV401 compile this file too, with SDKLIBV322, SDKLIBV40 or SDKLIBV401 defined.
+' Shared by the v4 SdkLibs: SdkLibV322 (107) SdkLibV40, SdkLibV401 and SdkLibV345 compile this file too, with SDKLIBV322, SDKLIBV40, SDKLIBV401 or SDKLIBV345 defined.
 #If SDKLIBV322 Then
 Namespace SdkLibV322.Gui.Utility
 #ElseIf SDKLIBV40 Then
 Namespace SdkLibV40.Gui.Utility
 #ElseIf SDKLIBV401 Then
 Namespace SdkLibV401.Gui.Utility
-#ElseIf SDKLIBV401 Then
-Namespace SdkLibV401.Gui.Utility
+#ElseIf SDKLIBV345 Then
+Namespace SdkLibV345.Gui.Utility
 #Else
 Namespace SdkLibV34.Gui.Utility
 #End If
