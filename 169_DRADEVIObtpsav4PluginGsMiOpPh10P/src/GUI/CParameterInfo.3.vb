@@ -425,19 +425,19 @@ Namespace GUI
             ' seven entries (slots 0 to 6). Slot 3 is never read. Replace returns an empty string,
             ' as does any flag not listed.
             Select Case objEditFlag
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
                     Return myEditModeString(0)
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Edit
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
                     Return myEditModeString(1)
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Display
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return myEditModeString(2)
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Replace
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     Return ""
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
                     Return myEditModeString(4)
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Regist
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
                     Return myEditModeString(5)
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Setting
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return myEditModeString(6)
                 Case Else
                     Return ""

@@ -840,7 +840,7 @@ Namespace GUI
                 ' Otherwise the flag is set to NoEdit.
                 Me.UpdateAdminTree(objEditFolag, objDevice)
             Else
-                objEditFolag = EEditFlag.NoEdit
+                objEditFolag = EEditFlag.Registered
             End If
 
             'ﾒﾆｭｰの使用可不可設定
@@ -880,7 +880,7 @@ Namespace GUI
             If Me.myDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.GetAdminConfiguration).DoLoad Then
                 Me.UpdateAdminTree(objEditFlag, objDevice)
             Else
-                objEditFlag = EEditFlag.NoEdit
+                objEditFlag = EEditFlag.Registered
             End If
 
             'ﾒﾆｭｰの使用可不可設定

@@ -343,8 +343,8 @@ Namespace GUI
             Select Case enmEditFlag
                 ' Only the Ready_Add and Ready_Modify flags count as errors. Every other flag
                 ' returns False.
-                Case Device.Common.CEnumDefine.EEditFlag.Ready_Add, _
-                     Device.Common.CEnumDefine.EEditFlag.Ready_Modify
+                Case Device.Common.CEnumDefine.EEditFlag.OnError, _
+                     Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return True
                 Case Else
                     Return False
@@ -363,9 +363,9 @@ Namespace GUI
             Select Case enmEditFlag
                 ' Add, Update and Delete count as edits. Every other flag, including the Ready_
                 ' ones, returns False.
-                Case Device.Common.CEnumDefine.EEditFlag.Add, _
-                     Device.Common.CEnumDefine.EEditFlag.Update, _
-                     Device.Common.CEnumDefine.EEditFlag.Delete
+                Case Device.Common.CEnumDefine.EEditFlag.Appended, _
+                     Device.Common.CEnumDefine.EEditFlag.Modified, _
+                     Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return True
                 Case Else
                     Return False

@@ -185,7 +185,7 @@ Partial Public Class CParameterInfo
                 Return Library.CResource.GetResource("AuthModeSimple_UserAuth", "", "")
             Case DataObjectV345.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-            Case DataObjectV345.Device.UserAuth.CAuthSetting.EAuthModeSimple.LocalDeviceAuth 'ADD 2013/10/30 openSPIPAプロファイル対応(SpecTest#6845)
+            Case DataObjectV345.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode 'ADD 2013/10/30 openSPIPAプロファイル対応(SpecTest#6845)
                 Return ""
             Case Else
                 Return ""
@@ -202,7 +202,7 @@ Partial Public Class CParameterInfo
 
         ' Every mode except ServerAuthEx returns True, including None and the track-only modes.
         Select Case objAuthSetting.SimpleAuthenticateMode
-            Case DataObjectV345.Device.UserAuth.CAuthSetting.EAuthModeSimple.ServerAuthEx 'ADD 2013/10/30 外部サーバー認証(名称変更対応)
+            Case DataObjectV345.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer 'ADD 2013/10/30 外部サーバー認証(名称変更対応)
                 Return False
 
             Case Else
@@ -229,7 +229,7 @@ Partial Public Class CParameterInfo
                  , DataObjectV345.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True
 
-            Case DataObjectV345.Device.UserAuth.CAuthSetting.EAuthModeSimple.LocalDeviceAuth 'ADD 2013/10/30 openSPIPAプロファイル対応(SpecTest#6845)
+            Case DataObjectV345.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode 'ADD 2013/10/30 openSPIPAプロファイル対応(SpecTest#6845)
                 Return False
 
             Case Else
@@ -259,7 +259,7 @@ Partial Public Class CParameterInfo
             Case DataObjectV345.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True
 
-            Case DataObjectV345.Device.UserAuth.CAuthSetting.EAuthModeSimple.LocalDeviceAuth 'ADD 2013/10/30 openSPIPAプロファイル対応(SpecTest#6845)
+            Case DataObjectV345.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode 'ADD 2013/10/30 openSPIPAプロファイル対応(SpecTest#6845)
                 Return False
 
             Case Else
@@ -289,10 +289,10 @@ Partial Public Class CParameterInfo
                 , DataObjectV345.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True
 
-            Case DataObjectV345.Device.UserAuth.CAuthSetting.EAuthModeSimple.LocalDeviceAuth 'ADD 2013/10/30 openSPIPAプロファイル対応(SpecTest#6845)
+            Case DataObjectV345.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode 'ADD 2013/10/30 openSPIPAプロファイル対応(SpecTest#6845)
                 Return False
 
-            Case DataObjectV345.Device.UserAuth.CAuthSetting.EAuthModeSimple.ServerAuthEx 'ADD 2013/10/30 外部サーバー認証(名称変更対応)
+            Case DataObjectV345.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer 'ADD 2013/10/30 外部サーバー認証(名称変更対応)
                 Return False
 
             Case Else
@@ -437,10 +437,9 @@ Partial Public Class CParameterInfo
                         .GetDataCount()
                     End With
                 Case TreeItem_ProgramKeySetting
-                    With CType(myAbstractMfpView(intFunctionItem), MdiChild.AddressSetting.MfpProgramKeySetting)
-                        .ReDispListView()
-                        .GetDataCount()
-                    End With
+                    ' MfpProgramKeySetting: out of the build
+                    CallByName(myAbstractMfpView(intFunctionItem), "ReDispListView", CallType.Method)
+                    CallByName(myAbstractMfpView(intFunctionItem), "GetDataCount", CallType.Method)
                 ' The user view only redraws its list. Unlike the two address views, it has no
                 ' data count to refresh.
                 Case 6
@@ -526,15 +525,12 @@ Partial Public Class CParameterInfo
 
         ' There is no Nothing check here, unlike UpdateListViewItem. Both IP filtering views must
         ' already exist, or the member calls on the cast view fail.
-        With CType(myAbstractMfpView(TreeItem_IpFilterAdmission), MdiChild.AdminSetting.Network.IPFiltering.MfpAdmissionSetting)
-            .ResetObjectToGUI(objDeviceAdminSetting)
-            .ReviewSubItem()
-        End With
+        ' MfpAdmissionSetting, MfpRejectionSetting: out of the build
+        CallByName(myAbstractMfpView(TreeItem_IpFilterAdmission), "ResetObjectToGUI", CallType.Method, objDeviceAdminSetting)
+        CallByName(myAbstractMfpView(TreeItem_IpFilterAdmission), "ReviewSubItem", CallType.Method)
 
-        With CType(myAbstractMfpView(TreeItem_IpFilterRejection), MdiChild.AdminSetting.Network.IPFiltering.MfpRejectionSetting)
-            .ResetObjectToGUI(objDeviceAdminSetting)
-            .ReviewSubItem()
-        End With
+        CallByName(myAbstractMfpView(TreeItem_IpFilterRejection), "ResetObjectToGUI", CallType.Method, objDeviceAdminSetting)
+        CallByName(myAbstractMfpView(TreeItem_IpFilterRejection), "ReviewSubItem", CallType.Method)
 
 
     End Sub
@@ -555,15 +551,15 @@ Partial Public Class CParameterInfo
                 Select Case .WhatIsMyServerType
                     Case DataObjectV345.Device.Common.CEnumDefine.AuthServerType.ActiveDirectory
                         Return .ActiveDirectoryInfo.ActiveDirectoryDomain
-                    Case DataObjectV345.Device.Common.CEnumDefine.AuthServerType.LDAPServer
+                    Case DataObjectV345.Device.Common.CEnumDefine.AuthServerType.Ldap
                         Return .LdapServerInfo.ServerAddress
                     Case DataObjectV345.Device.Common.CEnumDefine.AuthServerType.Nds
                         Return .NdsInfo.NdsTree
                     Case DataObjectV345.Device.Common.CEnumDefine.AuthServerType.Ntlm
                         Return .NtlmInfo.NtlmDomain
-                    Case DataObjectV345.Device.Common.CEnumDefine.AuthServerType.NtlmSsp
+                    Case DataObjectV345.Device.Common.CEnumDefine.AuthServerType.Ntlmv2
                         Return .NtlmInfo.NtlmDomain
-                    Case DataObjectV345.Device.Common.CEnumDefine.AuthServerType.OpenLdap 'Ver2.0 2014/09/17 Change openLDAP認証対応(XRIT No.1207,1247)
+                    Case DataObjectV345.Device.Common.CEnumDefine.AuthServerType.NdsOverTcpIp 'Ver2.0 2014/09/17 Change openLDAP認証対応(XRIT No.1207,1247)
                         Return .NdsInfo.NdsTree
                     Case Else
                         Return ""
@@ -604,15 +600,15 @@ Partial Public Class CParameterInfo
                         ' Indexes 0 to 5 must match the order in which myServerType was filled. If
                         ' the array holds fewer than six entries, the higher cases throw.
                         Return myServerType(0)
-                    Case DataObjectV345.Device.Common.CEnumDefine.AuthServerType.LDAPServer
+                    Case DataObjectV345.Device.Common.CEnumDefine.AuthServerType.Ldap
                         Return myServerType(1)
                     Case DataObjectV345.Device.Common.CEnumDefine.AuthServerType.Nds
                         Return myServerType(2)
                     Case DataObjectV345.Device.Common.CEnumDefine.AuthServerType.Ntlm
                         Return myServerType(3)
-                    Case DataObjectV345.Device.Common.CEnumDefine.AuthServerType.NtlmSsp
+                    Case DataObjectV345.Device.Common.CEnumDefine.AuthServerType.Ntlmv2
                         Return myServerType(4)
-                    Case DataObjectV345.Device.Common.CEnumDefine.AuthServerType.OpenLdap 'Ver2.0 2014/09/17 Change openLDAP認証対応(XRIT No.1207,1247)
+                    Case DataObjectV345.Device.Common.CEnumDefine.AuthServerType.NdsOverTcpIp 'Ver2.0 2014/09/17 Change openLDAP認証対応(XRIT No.1207,1247)
                         Return myServerType(5)
                     Case Else
                         Return ""

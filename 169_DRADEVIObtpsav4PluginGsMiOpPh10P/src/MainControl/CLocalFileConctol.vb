@@ -219,19 +219,19 @@ Private Shared Function createNewDeviceData(ByVal _DeviceManagementInfo As Inter
             ' D3 pads to at least three digits. So 7 becomes "007", 100 stays "100", and 2000
             ' becomes "2000".
             tmp.AbbrNo = i.ToString("D3")
-            tmp.EditFlag = EEditFlag.Empty
+            tmp.EditFlag = EEditFlag.NotRegistered
             .AbbrCollection.Add(tmp.Copy)
         Next
         For i As Integer = 1 To 100
             tmpG = New CGroupAbbr
             tmpG.GroupAbbrNo = i.ToString("D3")
-            tmpG.EditFlag = EEditFlag.Empty
+            tmpG.EditFlag = EEditFlag.NotRegistered
             .GroupAbbrCollection.Add(tmpG.Copy)
         Next
         For i As Integer = 1 To 400
             tmpK = New CProgramKey
             tmpK.KeyNo = i.ToString("D3")
-            tmpK.EditFlag = EEditFlag.Empty
+            tmpK.EditFlag = EEditFlag.NotRegistered
             .ProgramKeyCollection.Add(tmpK.Copy)
         Next
     End With
@@ -786,7 +786,7 @@ Public Shared Function WriteToLocalFile(ByVal _Device As CDevice, ByVal _DeviceM
         ' Edit or Add, and the later loops turn those flags into None.
         Dim tmp As CAbbr = _Device.DeviceData.Address.AbbrCollection(i)
         Select Case tmp.EditFlag
-            Case EEditFlag.Edit, EEditFlag.Add
+            Case EEditFlag.Modified, EEditFlag.Appended
                 If tmp.SendConfiguration.AddressInfo.SendMode = "Box" Then
 
                     ' A box-mode address with no BoxID gets a new public box named after the
@@ -815,7 +815,7 @@ Public Shared Function WriteToLocalFile(ByVal _Device As CDevice, ByVal _DeviceM
     For i As Integer = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1
         Dim tmp As CProgramKey = _Device.DeviceData.Address.ProgramKeyCollection(i)
         Select Case tmp.EditFlag
-            Case EEditFlag.Edit, EEditFlag.Add
+            Case EEditFlag.Modified, EEditFlag.Appended
                 If tmp.SendConfiguration.AddressInfo.SendMode = "Box" Then
 
                     If tmp.SendConfiguration.AddressInfo.BoxMode.BoxID Is Nothing OrElse tmp.SendConfiguration.AddressInfo.BoxMode.BoxID.Equals("") Then
@@ -842,19 +842,19 @@ Public Shared Function WriteToLocalFile(ByVal _Device As CDevice, ByVal _DeviceM
     For i As Integer = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1
         Dim tmp As CAbbr = _Device.DeviceData.Address.AbbrCollection(i)
         Select Case tmp.EditFlag
-            Case EEditFlag.Edit, EEditFlag.Add
+            Case EEditFlag.Modified, EEditFlag.Appended
                 'Addから初期保持状態にチェンジ
-                tmp.EditFlag = EEditFlag.None
+                tmp.EditFlag = EEditFlag.Registered
 
                 Utility.CAddressSetting.UpdateSmbData(tmp.SendConfiguration.AddressInfo)
 
             ' Deleted entries keep their position and AbbrNo, but lose all other data.
-            Case EEditFlag.Delete
+            Case EEditFlag.Deleted
                 '初期保持から空にチェンジ
                 Dim retTmp As New CAbbr
 
                 retTmp.AbbrNo = tmp.AbbrNo
-                retTmp.EditFlag = EEditFlag.Empty
+                retTmp.EditFlag = EEditFlag.NotRegistered
 
                 tmp = retTmp
         End Select
@@ -864,16 +864,16 @@ Public Shared Function WriteToLocalFile(ByVal _Device As CDevice, ByVal _DeviceM
     For i As Integer = 0 To _Device.DeviceData.Address.GroupAbbrCollection.Count - 1
         Dim tmp As CGroupAbbr = _Device.DeviceData.Address.GroupAbbrCollection(i)
         Select Case tmp.EditFlag
-            Case EEditFlag.Edit, EEditFlag.Add
+            Case EEditFlag.Modified, EEditFlag.Appended
                 'Addから初期保持状態にチェンジ
-                tmp.EditFlag = EEditFlag.None
+                tmp.EditFlag = EEditFlag.Registered
 
-            Case EEditFlag.Delete
+            Case EEditFlag.Deleted
                 '初期保持から空にチェンジ
                 Dim retTmp As New CGroupAbbr
 
                 retTmp.GroupAbbrNo = tmp.GroupAbbrNo
-                retTmp.EditFlag = EEditFlag.Empty
+                retTmp.EditFlag = EEditFlag.NotRegistered
 
                 tmp = retTmp
         End Select
@@ -883,18 +883,18 @@ Public Shared Function WriteToLocalFile(ByVal _Device As CDevice, ByVal _DeviceM
     For i As Integer = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1
         Dim tmp As CProgramKey = _Device.DeviceData.Address.ProgramKeyCollection(i)
         Select Case tmp.EditFlag
-            Case EEditFlag.Edit, EEditFlag.Add
+            Case EEditFlag.Modified, EEditFlag.Appended
                 'Addから初期保持状態にチェンジ
-                tmp.EditFlag = EEditFlag.None
+                tmp.EditFlag = EEditFlag.Registered
 
                 Utility.CAddressSetting.UpdateSmbData(tmp.SendConfiguration.AddressInfo)
 
-            Case EEditFlag.Delete
+            Case EEditFlag.Deleted
                 '初期保持から空にチェンジ
                 Dim retTmp As New CProgramKey
 
                 retTmp.KeyNo = tmp.KeyNo
-                retTmp.EditFlag = EEditFlag.Empty
+                retTmp.EditFlag = EEditFlag.NotRegistered
 
                 tmp = retTmp
         End Select
@@ -908,46 +908,46 @@ Public Shared Function WriteToLocalFile(ByVal _Device As CDevice, ByVal _DeviceM
             ' Scan setting slots are cleared in place rather than replaced. Delete also sets Entry
             ' to "False" before ClearData.
             Select Case .SubjectSettingList(i).EditFlag
-                Case EEditFlag.Edit, EEditFlag.Add
+                Case EEditFlag.Modified, EEditFlag.Appended
                     'Addから初期保持状態にチェンジ
-                    .SubjectSettingList(i).EditFlag = CEnumDefine.EEditFlag.None
-                Case EEditFlag.Delete
+                    .SubjectSettingList(i).EditFlag = CEnumDefine.EEditFlag.Registered
+                Case EEditFlag.Deleted
                     .SubjectSettingList(i).Entry = Boolean.FalseString
                     .SubjectSettingList(i).ClearData()
-                    .SubjectSettingList(i).EditFlag = CEnumDefine.EEditFlag.Empty
+                    .SubjectSettingList(i).EditFlag = CEnumDefine.EEditFlag.NotRegistered
             End Select
         Next
         'Content
         For i As Integer = 0 To .ContentSettingList.Count - 1
             Select Case .ContentSettingList(i).EditFlag
-                Case EEditFlag.Edit, EEditFlag.Add
+                Case EEditFlag.Modified, EEditFlag.Appended
                     'Addから初期保持状態にチェンジ
-                    .ContentSettingList(i).EditFlag = CEnumDefine.EEditFlag.None
-                Case EEditFlag.Delete
+                    .ContentSettingList(i).EditFlag = CEnumDefine.EEditFlag.Registered
+                Case EEditFlag.Deleted
                     .ContentSettingList(i).ClearData()
-                    .ContentSettingList(i).EditFlag = CEnumDefine.EEditFlag.Empty
+                    .ContentSettingList(i).EditFlag = CEnumDefine.EEditFlag.NotRegistered
             End Select
         Next
         'Prefix
         For i As Integer = 0 To .PrefixSettingList.Count - 1
             Select Case .PrefixSettingList(i).EditFlag
-                Case EEditFlag.Edit, EEditFlag.Add
+                Case EEditFlag.Modified, EEditFlag.Appended
                     'Addから初期保持状態にチェンジ
-                    .PrefixSettingList(i).EditFlag = CEnumDefine.EEditFlag.None
-                Case EEditFlag.Delete
+                    .PrefixSettingList(i).EditFlag = CEnumDefine.EEditFlag.Registered
+                Case EEditFlag.Deleted
                     .PrefixSettingList(i).ClearData()
-                    .PrefixSettingList(i).EditFlag = CEnumDefine.EEditFlag.Empty
+                    .PrefixSettingList(i).EditFlag = CEnumDefine.EEditFlag.NotRegistered
             End Select
         Next
         'suffix
         For i As Integer = 0 To .SuffixSettingList.Count - 1
             Select Case .SuffixSettingList(i).EditFlag
-                Case EEditFlag.Edit, EEditFlag.Add
+                Case EEditFlag.Modified, EEditFlag.Appended
                     'Addから初期保持状態にチェンジ
-                    .SuffixSettingList(i).EditFlag = CEnumDefine.EEditFlag.None
-                Case EEditFlag.Delete
+                    .SuffixSettingList(i).EditFlag = CEnumDefine.EEditFlag.Registered
+                Case EEditFlag.Deleted
                     .SuffixSettingList(i).ClearData()
-                    .SuffixSettingList(i).EditFlag = CEnumDefine.EEditFlag.Empty
+                    .SuffixSettingList(i).EditFlag = CEnumDefine.EEditFlag.NotRegistered
             End Select
         Next
     End With
@@ -955,7 +955,7 @@ Public Shared Function WriteToLocalFile(ByVal _Device As CDevice, ByVal _DeviceM
     '認証関連
     Utility.CAuthSetting.UpdateSmbData(_Device.DeviceData.Authentication.AuthSetting)
     ' The auth setting is always marked unchanged after saving, whatever its previous flag.
-    _Device.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.None
+    _Device.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Registered
 
     Dim user As CUserInfo
     'user
@@ -964,7 +964,7 @@ Public Shared Function WriteToLocalFile(ByVal _Device As CDevice, ByVal _DeviceM
         ' visited.
         user = _Device.DeviceData.Authentication.UserCollection.Item(i)
         Select Case user.EditFlag
-            Case EEditFlag.Delete
+            Case EEditFlag.Deleted
                 _Device.DeviceData.Authentication.UserCollection.RemoveAt(i)
         End Select
     Next
@@ -984,7 +984,7 @@ Public Shared Function WriteToLocalFile(ByVal _Device As CDevice, ByVal _DeviceM
             user = _Device.DeviceData.Authentication.UserCollection.Item(i)
 
             Select Case user.EditFlag
-                Case CEnumDefine.EEditFlag.Add
+                Case CEnumDefine.EEditFlag.Appended
                     Dim boxInfo As New CBoxInfo
                     ' The box is named after the user's AuthNo, owned by the user's UserName, and
                     ' marked Private.
@@ -1008,8 +1008,8 @@ Public Shared Function WriteToLocalFile(ByVal _Device As CDevice, ByVal _DeviceM
         user = _Device.DeviceData.Authentication.UserCollection.Item(i)
 
         Select Case user.EditFlag
-            Case EEditFlag.Add, EEditFlag.Edit, EEditFlag.None
-                user.EditFlag = EEditFlag.None
+            Case EEditFlag.Appended, EEditFlag.Modified, EEditFlag.Registered
+                user.EditFlag = EEditFlag.Registered
         End Select
         _Device.DeviceData.Authentication.UserCollection.Item(i) = user
     Next
@@ -1022,7 +1022,7 @@ Public Shared Function WriteToLocalFile(ByVal _Device As CDevice, ByVal _DeviceM
     For i As Integer = _Device.DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
         track = _Device.DeviceData.Authentication.TrackCollection.Item(i)
         Select Case track.EditFlag
-            Case EEditFlag.Delete
+            Case EEditFlag.Deleted
                 _Device.DeviceData.Authentication.TrackCollection.RemoveAt(i)
         End Select
     Next
@@ -1031,8 +1031,8 @@ Public Shared Function WriteToLocalFile(ByVal _Device As CDevice, ByVal _DeviceM
         track = _Device.DeviceData.Authentication.TrackCollection.Item(i)
 
         Select Case track.EditFlag
-            Case EEditFlag.Add, EEditFlag.Edit, EEditFlag.None
-                track.EditFlag = EEditFlag.None
+            Case EEditFlag.Appended, EEditFlag.Modified, EEditFlag.Registered
+                track.EditFlag = EEditFlag.Registered
         End Select
         _Device.DeviceData.Authentication.TrackCollection(i) = track
     Next
@@ -1051,15 +1051,15 @@ Public Shared Function WriteToLocalFile(ByVal _Device As CDevice, ByVal _DeviceM
         temp = _Device.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(i)
 
         Select Case temp.EditFlag
-            Case EEditFlag.Add, EEditFlag.Edit, EEditFlag.None
-                temp.EditFlag = EEditFlag.None
+            Case EEditFlag.Appended, EEditFlag.Modified, EEditFlag.Registered
+                temp.EditFlag = EEditFlag.Registered
                 temp.IsEntryInfo = True
-            Case EEditFlag.Delete
+            Case EEditFlag.Deleted
                 Dim retTmp As New CAuthenticationServerInfo
 
                 retTmp.Index = temp.Index
                 retTmp.IsEntryInfo = False
-                retTmp.EditFlag = EEditFlag.Empty
+                retTmp.EditFlag = EEditFlag.NotRegistered
                 temp = retTmp
         End Select
         _Device.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(i) = temp

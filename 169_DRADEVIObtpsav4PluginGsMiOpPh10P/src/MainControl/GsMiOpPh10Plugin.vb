@@ -464,17 +464,17 @@ Namespace MainControl
             Dim EditFlag As Device.Common.CEnumDefine.EEditFlag
             For lp As Integer = 0 To targetData.Address.AbbrCollection.Count - 1
                 EditFlag = targetData.Address.AbbrCollection(lp).EditFlag
-                If EditFlag = Device.Common.CEnumDefine.EEditFlag.Added OrElse EditFlag = Device.Common.CEnumDefine.EEditFlag.Updated Then
+                If EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended OrElse EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified Then
                     CAddressSetting.UpdateSmbData(targetData.Address.AbbrCollection(lp).SendConfiguration.AddressInfo)
                 End If
             Next
             For lp As Integer = 0 To targetData.Address.ProgramKeyCollection.Count - 1
                 EditFlag = targetData.Address.ProgramKeyCollection(lp).EditFlag
-                If EditFlag = Device.Common.CEnumDefine.EEditFlag.Added OrElse EditFlag = Device.Common.CEnumDefine.EEditFlag.Updated Then
+                If EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended OrElse EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified Then
                     CAddressSetting.UpdateSmbData(targetData.Address.ProgramKeyCollection(lp).SendConfiguration.AddressInfo)
                 End If
             Next
-            If targetData.Authentication.AuthSetting.EditFlag = Device.Common.CEnumDefine.EEditFlag.Updated Then
+            If targetData.Authentication.AuthSetting.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified Then
                 CAuthSetting.UpdateSmbData(targetData.Authentication.AuthSetting)
             End If
 

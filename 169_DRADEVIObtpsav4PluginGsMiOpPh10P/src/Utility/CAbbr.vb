@@ -93,7 +93,7 @@ Namespace Utility
                     If .IsEntry = True Then
                         'validate check
                         If Validator(objAbbr, strErrorResource, sUseBoxID, devDate) = False Then
-                            .EditFlag = EEditFlag.ErrorUnKnown
+                            .EditFlag = EEditFlag.OnError
                         End If
                     End If
                 End With
@@ -194,7 +194,7 @@ Namespace Utility
 
             For Each objAbbr As Device.Address.CAbbr In objAbbrCollection
                 Select Case objAbbr.EditFlag
-                    Case EEditFlag.NoEdit, EEditFlag.IsEdit, EEditFlag.ToWait
+                    Case EEditFlag.Modified, EEditFlag.Appended, EEditFlag.Registered
                         intEntryCount = intEntryCount + 1
                 End Select
             Next
@@ -270,14 +270,14 @@ Namespace Utility
 
             For i = 0 To objFromData.Count - 1
                 For j = intErrorStartIndex To objToData.Count - 1
-                    If objToData(j).EditFlag = EEditFlag.ToNothing Then
-                        objFromData(i).EditFlag = EEditFlag.IsEdit
+                    If objToData(j).EditFlag = EEditFlag.NotRegistered Then
+                        objFromData(i).EditFlag = EEditFlag.Appended
                         objFromData(i).AbbrNo = objToData(j).AbbrNo
                         objToData(j) = New DataConvertV345.UnityToUnity.V20toV345.Address.CAbbr().ConvertItem(objFromData(i), Nothing)
                         ' "True" is only a non-empty box ID, so the Box check runs. Certificate
                         ' expiry is judged against the local clock (Now), not a device date.
                         If Validator(objToData(j), strErrorResource, True.ToString, Now.ToString) = False Then
-                            objToData(j).EditFlag = EEditFlag.ErrorUnKnown
+                            objToData(j).EditFlag = EEditFlag.OnError
                         End If
                         ' The next source resumes after this slot, so each slot is filled at most
                         ' once and earlier slots are not scanned again.
@@ -390,7 +390,7 @@ Namespace Utility
                             End If
                         ' MyBox, like any mode not listed here, leaves objSupportedAbbr as
                         ' Nothing, so the entry is dropped.
-                        Case SendModeType.MyBox
+                        Case SendModeType.Box
                         Case SendModeType.SipFax
                             If objParameterInfo.IsSupportSipFax(objMyDeviceInfo) Then
                                 objSupportedAbbr = objClipAbbr.Copy
@@ -454,7 +454,7 @@ Namespace Utility
             objNewGroupType = GetSendGroupType(objEditAbbr.SendConfiguration.AddressInfo.SendMode)
 
             ' A cleared entry is not unlinked here and no prompt is shown.
-            If objEditAbbr.EditFlag = EEditFlag.ToNothing Then
+            If objEditAbbr.EditFlag = EEditFlag.NotRegistered Then
                 Return DialogResult.OK
             End If
 
@@ -476,7 +476,7 @@ Namespace Utility
                     If (.IsEntry = True) Or (.IsError = True) Then
                         ' Moving an entry into the Abbr group type keeps all links. Only a move to
                         ' Scan or Fax unlinks it from groups of another type.
-                        If (objNewGroupType <> SendGroupType.Abbr) Then
+                        If (objNewGroupType <> SendGroupType.DoNotCare) Then
                             If .WhatIsMySendGroup <> objNewGroupType Then
 
                                 intDeleteIdx = -1
@@ -495,8 +495,8 @@ Namespace Utility
                                     .AbbrNoList.RemoveAt(intDeleteIdx)
                                     ' A group waiting to be sent reverts to NoEdit once it has
                                     ' lost a member.
-                                    If .EditFlag = Device.Common.CEnumDefine.EEditFlag.ToWait Then
-                                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.NoEdit
+                                    If .EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
+                                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                                     End If
 
                                     intArrayCount = intArrayCount - 1
@@ -520,11 +520,11 @@ Namespace Utility
             For Each objProgramKey As Device.Address.CProgramKey In objProgramKeyCollection
                 With objProgramKey
                     If (.IsEntry = True) Or (.IsError = True) Then
-                        If (objNewGroupType <> SendGroupType.Abbr) Then
+                        If (objNewGroupType <> SendGroupType.DoNotCare) Then
                             If .WhatIsMySendGroup <> objNewGroupType Then
                                 ' Only Group-mode program keys that point at the edited entry's
                                 ' number are deleted.
-                                If (.WhatIsMySendMode = SendModeType.Group) Then
+                                If (.WhatIsMySendMode = SendModeType.GroupAbbr) Then
                                     If CInt(.SendConfiguration.AddressInfo.AbbrNo) = CInt(objEditAbbr.AbbrNo) Then
 
                                         CProgramKey.DeleteProgramKey(objProgramKey)
@@ -555,7 +555,7 @@ Namespace Utility
             Select Case strSendMode
 
                 Case "Email"
-                    Return SendGroupType.Abbr
+                    Return SendGroupType.DoNotCare
                 Case "Ftp"
                     Return SendGroupType.Scan
                 Case "Smb"
@@ -563,19 +563,19 @@ Namespace Utility
                 Case "Fax"
                     Return SendGroupType.Fax
                 Case "Box"
-                    Return SendGroupType.Abbr
+                    Return SendGroupType.DoNotCare
                 Case "Ifax"
-                    Return SendGroupType.Abbr
+                    Return SendGroupType.DoNotCare
                 Case "Abbr"
-                    Return SendGroupType.Abbr
+                    Return SendGroupType.DoNotCare
                 Case "GroupAbbr"
-                    Return SendGroupType.Abbr
+                    Return SendGroupType.DoNotCare
                 Case "UniversalSend"
-                    Return SendGroupType.Abbr
+                    Return SendGroupType.DoNotCare
                 Case "None"
-                    Return SendGroupType.Abbr
+                    Return SendGroupType.DoNotCare
                 Case ""
-                    Return SendGroupType.Abbr
+                    Return SendGroupType.DoNotCare
 
                 Case "SipFax"
 
@@ -645,8 +645,8 @@ Namespace Utility
             For i = 0 To objFromData.Count - 1
 
                 For j = intErrorStartIndex To objToData.Count - 1
-                    If objToData(j).EditFlag = Device.Common.CEnumDefine.EEditFlag.ToNothing Then
-                        objFromData(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.IsEdit
+                    If objToData(j).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
+                        objFromData(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                         objFromData(i).AbbrNo = objToData(j).AbbrNo
                         ' The source object itself goes into the slot, not a copy, so later
                         ' changes to it show in both collections.
@@ -667,7 +667,7 @@ Namespace Utility
                         End If
 
                         If Validator(objToData(j), strErrorResource, True.ToString, Now.ToString) = False Then
-                            objToData(j).EditFlag = Device.Common.CEnumDefine.EEditFlag.ErrorUnKnown
+                            objToData(j).EditFlag = Device.Common.CEnumDefine.EEditFlag.OnError
                         End If
                         intErrorStartIndex = j + 1
                         intAddCount = intAddCount + 1

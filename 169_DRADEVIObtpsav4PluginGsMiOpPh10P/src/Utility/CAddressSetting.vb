@@ -37,9 +37,9 @@ Public Class CAddressSetting
                     ' The current IsEntry is not used here; an item in error takes its flag from
                     ' whether the original item at the same position was registered.
                     If objAbbrOriginalCollection(iCounter).IsEntry = True Then
-                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.ModifiedToEntry
+                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
                     Else
-                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.ModifiedToNotEntry
+                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     End If
                 Else
                     ' Unregistered items without an error are left as they are, flag included.
@@ -49,10 +49,10 @@ Public Class CAddressSetting
                         ' An item flagged Added becomes ModifiedToNotEntry; every other registered
                         ' item becomes ModifiedToEntry.
                         Select Case .EditFlag
-                            Case Device.Common.CEnumDefine.EEditFlag.Added
-                                .EditFlag = Device.Common.CEnumDefine.EEditFlag.ModifiedToNotEntry
+                            Case Device.Common.CEnumDefine.EEditFlag.Appended
+                                .EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             Case Else
-                                .EditFlag = Device.Common.CEnumDefine.EEditFlag.ModifiedToEntry
+                                .EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
                         End Select
 
                     End If
@@ -78,19 +78,19 @@ Public Class CAddressSetting
                     .SetDefault(False)
 
                     If objGroupAbbrOriginalCollection(iCounter).IsEntry = True Then
-                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.ModifiedToEntry
+                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
                     Else
-                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.ModifiedToNotEntry
+                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     End If
                 Else
                     If .IsEntry Then
                         .SetDefault(False)
 
                         Select Case .EditFlag
-                            Case Device.Common.CEnumDefine.EEditFlag.Added
-                                .EditFlag = Device.Common.CEnumDefine.EEditFlag.ModifiedToNotEntry
+                            Case Device.Common.CEnumDefine.EEditFlag.Appended
+                                .EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             Case Else
-                                .EditFlag = Device.Common.CEnumDefine.EEditFlag.ModifiedToEntry
+                                .EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
                         End Select
 
                     End If
@@ -114,19 +114,19 @@ Public Class CAddressSetting
                     .SetDefault(False)
 
                     If objProgramKeyOriginalCollection(iCounter).IsEntry = True Then
-                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.ModifiedToEntry
+                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
                     Else
-                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.ModifiedToNotEntry
+                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     End If
                 Else
                     If .IsEntry Then
                         .SetDefault(False)
 
                         Select Case .EditFlag
-                            Case Device.Common.CEnumDefine.EEditFlag.Added
-                                .EditFlag = Device.Common.CEnumDefine.EEditFlag.ModifiedToNotEntry
+                            Case Device.Common.CEnumDefine.EEditFlag.Appended
+                                .EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             Case Else
-                                .EditFlag = Device.Common.CEnumDefine.EEditFlag.ModifiedToEntry
+                                .EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
                         End Select
 
                     End If

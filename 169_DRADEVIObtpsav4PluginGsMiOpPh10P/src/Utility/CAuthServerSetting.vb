@@ -106,7 +106,7 @@ Public Class CAuthServerSetting
                      objAuthenticationServerInfoList) Then
             ' Marks the entry as E_DUPLICATE. When called from AllValidator, any False result then
             ' overwrites the flag with E_INCORRECT.
-            objAuthenticationServerInfo.EditFlag = CEnumDefine.EEditFlag.E_DUPLICATE
+            objAuthenticationServerInfo.EditFlag = CEnumDefine.EEditFlag.OnErrorDuplicate
             strErrorResource = "ValidateError_ServerNameDuplicated"
             ' Records ServerName as the failing item, so the error can be shown against that
             ' field.
@@ -124,7 +124,7 @@ Public Class CAuthServerSetting
                 ' Entries with IsEntry False are never validated. The index i is passed so
                 ' IsDuplicate skips the entry itself.
                 If .Item(i).IsEntry AndAlso Not Validator(.Item(i), i, objAuthenticationServerInfoList, strErrorResource) Then
-                    .Item(i).EditFlag = CEnumDefine.EEditFlag.E_INCORRECT
+                    .Item(i).EditFlag = CEnumDefine.EEditFlag.OnError
                 End If
             Next
         End With

@@ -35,7 +35,7 @@ Public Class CAuthSetting
         ' Only the combined user and track mode returns True. Every other simple mode returns
         ' False.
         Select Case objAuthSetting.SimpleAuthenticateMode
-            Case Device.UserAuth.CAuthSetting.EAuthModeSimple.E_UserAuthenticaionAndTraceAuthentication
+            Case Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True
         End Select
         Return False
@@ -68,7 +68,7 @@ Public Class CAuthSetting
         If Not SecurityValidator(objAuthSetting, objSecurity, strSecurityErrorResourceList, objSecurityErrorItemList) Then
             ' Only a security conflict sets E_INCORRECT here. A single-item failure returns
             ' without touching EditFlag.
-            objAuthSetting.EditFlag = CEnumDefine.EEditFlag.E_INCORRECT
+            objAuthSetting.EditFlag = CEnumDefine.EEditFlag.OnError
             Return False
         End If
 

@@ -53,11 +53,11 @@ Namespace Utility
 
             For Each objGroupAbbr In objGroupAbbrCollection
                 Select Case objGroupAbbr.EditFlag
-                    Case Common.CEnumDefine.EEditFlag.Edit
+                    Case Common.CEnumDefine.EEditFlag.Modified
                         intEntryCount += 1
-                    Case Common.CEnumDefine.EEditFlag.[New]
+                    Case Common.CEnumDefine.EEditFlag.Appended
                         intEntryCount += 1
-                    Case Common.CEnumDefine.EEditFlag.None
+                    Case Common.CEnumDefine.EEditFlag.Registered
                         intEntryCount += 1
                 End Select
             Next
@@ -113,7 +113,7 @@ Namespace Utility
                     If bFlg Then
                         With objGroupAbbr
                             If .AbbrNoList.Count > 0 Then
-                                .EditFlag = Common.CEnumDefine.EEditFlag.Edit
+                                .EditFlag = Common.CEnumDefine.EEditFlag.Modified
                             Else
                                 ' The flag is saved before SetDefault, so the choice below depends
                                 ' on the state the group had before the reset.
@@ -123,10 +123,10 @@ Namespace Utility
                                 Select Case DelFlgModeType
                                     ' A New group becomes TemporaryDelete. Any other group becomes
                                     ' DeleteFlagOn and has its TSI destinations cleared.
-                                    Case Common.CEnumDefine.EEditFlag.[New]
-                                        .EditFlag = Common.CEnumDefine.EEditFlag.TemporaryDelete
+                                    Case Common.CEnumDefine.EEditFlag.Appended
+                                        .EditFlag = Common.CEnumDefine.EEditFlag.NotRegistered
                                     Case Else
-                                        .EditFlag = Common.CEnumDefine.EEditFlag.DeleteFlagOn
+                                        .EditFlag = Common.CEnumDefine.EEditFlag.Deleted
                                         If IsLinkToTsi(TsiList, objGroupAbbr) = True Then
                                             RemoveTsiGroupAbbr(objGroupAbbr.GroupAbbrNo, TsiList)
                                         End If
@@ -214,7 +214,7 @@ Namespace Utility
             Dim objMessageBox As Library.CMessageBox
             Dim objProgramKey As DataObjectV345.Device.Address.CProgramKey
 
-            If objEditGroupAbbr.EditFlag = Common.CEnumDefine.EEditFlag.TemporaryDelete Then
+            If objEditGroupAbbr.EditFlag = Common.CEnumDefine.EEditFlag.NotRegistered Then
                 Return DialogResult.OK
             End If
 
@@ -233,7 +233,7 @@ Namespace Utility
                     ' Deletes only Group-mode program keys that are in an entry or error state,
                     ' point at this group number (compared as integers) and whose send group
                     ' differs from the edited one.
-                    If (.IsEntry() Or .IsError()) AndAlso .WhatIsMySendGroup <> objEditGroupAbbr.WhatIsMySendGroup AndAlso .WhatIsMySendMode = Common.CEnumDefine.SendModeType.Group AndAlso CInt(.SendConfiguration.AddressInfo.GroupAbbrNo) = CInt(objEditGroupAbbr.GroupAbbrNo) Then
+                    If (.IsEntry() Or .IsError()) AndAlso .WhatIsMySendGroup <> objEditGroupAbbr.WhatIsMySendGroup AndAlso .WhatIsMySendMode = Common.CEnumDefine.SendModeType.GroupAbbr AndAlso CInt(.SendConfiguration.AddressInfo.GroupAbbrNo) = CInt(objEditGroupAbbr.GroupAbbrNo) Then
                         CProgramKey.DeleteProgramKey(objProgramKey)
                     End If
                 End With
@@ -257,14 +257,14 @@ Namespace Utility
             ' unlinked from program keys.
             With objGroupAbbr
                 Select Case .EditFlag
-                    Case Common.CEnumDefine.EEditFlag.Edit, Common.CEnumDefine.EEditFlag.None
-                        .EditFlag = Common.CEnumDefine.EEditFlag.DeleteFlagOn
+                    Case Common.CEnumDefine.EEditFlag.Modified, Common.CEnumDefine.EEditFlag.Registered
+                        .EditFlag = Common.CEnumDefine.EEditFlag.Deleted
 
-                    Case Common.CEnumDefine.EEditFlag.[New]
-                        .EditFlag = Common.CEnumDefine.EEditFlag.TemporaryDelete
+                    Case Common.CEnumDefine.EEditFlag.Appended
+                        .EditFlag = Common.CEnumDefine.EEditFlag.NotRegistered
 
-                    Case Common.CEnumDefine.EEditFlag.Copy, Common.CEnumDefine.EEditFlag.NewAndIsError
-                        .EditFlag = Common.CEnumDefine.EEditFlag.TemporaryDelete
+                    Case Common.CEnumDefine.EEditFlag.OnError, Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                        .EditFlag = Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
 
                 .SetDefault(False)

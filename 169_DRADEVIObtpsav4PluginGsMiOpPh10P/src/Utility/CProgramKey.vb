@@ -167,7 +167,7 @@ Namespace Utility
                     ' the key Error_target_model.
                     If .IsEntry Then
                         If Validator(objProgramKey, strErrorResource, sUseBoxID, False, devDate) = False Then
-                            .EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Error_target_model
+                            .EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
                         End If
                     End If
                 End With
@@ -200,9 +200,9 @@ Namespace Utility
             '設定項目数
             For Each objProgramKey As DataObjectV345.Device.Address.CProgramKey In objProgramKeyCollection
                 Select Case objProgramKey.EditFlag
-                    Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NoEdit _
-                    , DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add _
-                    , DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered _
+                    , DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended _
+                    , DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
                         '有り
                         intEntryCount += 1
                 End Select
@@ -334,10 +334,10 @@ Namespace Utility
                             Dim enmBEditFlag As DataObjectV345.Device.Common.CEnumDefine.EEditFlag = .EditFlag
                             .SetDefault(False)
                             Select Case enmBEditFlag
-                                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add
-                                    .EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Invalid_Add
+                                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                                    .EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                                 Case Else
-                                    .EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Invalid_Update
+                                    .EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
                             End Select
                         End If
                     End With
@@ -406,10 +406,10 @@ Namespace Utility
                             Dim enmBEditFlag As DataObjectV345.Device.Common.CEnumDefine.EEditFlag = .EditFlag
                             .SetDefault(False)
                             Select Case enmBEditFlag
-                                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add
-                                    .EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Invalid_Add
+                                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                                    .EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                                 Case Else
-                                    .EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Invalid_Update
+                                    .EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
                             End Select
                         End If
                     End With
@@ -1627,7 +1627,7 @@ Namespace Utility
                         .Add(New CComboBoxListItem("JapanesePostCard", Library.CResource.GetResource("SizeCode_JapanesePostCard")))
                         .Add(New CComboBoxListItem("PhotoE", Library.CResource.GetResource("SizeCode_PhotoE")))
                         .Add(New CComboBoxListItem("PhotoL", Library.CResource.GetResource("SizeCode_PhotoL")))
-                    Case DataObjectV345.Device.Common.CEnumDefine.MarketAreaType.America
+                    Case DataObjectV345.Device.Common.CEnumDefine.MarketAreaType.NorthAmerica
                         .Add(New CComboBoxListItem("In4x6", Library.CResource.GetResource("SizeCode_In4x6")))
                         .Add(New CComboBoxListItem("In3x5", Library.CResource.GetResource("SizeCode_In3x5")))
                         .Add(New CComboBoxListItem("In225x325", Library.CResource.GetResource("SizeCode_In225x325")))
@@ -1858,14 +1858,14 @@ Namespace Utility
             ' already set, is left unchanged.
             With objProgramKey
                 Select Case .EditFlag
-                    Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NoEdit _
-                    , DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Update
-                        .EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Invalid_Update
-                    Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add
-                        .EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Invalid_Add
-                    Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Error_target_model _
-                    , DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Error_Data
-                        .EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Invalid_Add
+                    Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered _
+                    , DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                        .EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                        .EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError _
+                    , DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                        .EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
                 ' The name is cleared before SettingDefault on purpose. SettingDefault saves the
                 ' key's Name and writes it back after resetting, so clearing it first is what
@@ -1934,7 +1934,7 @@ Namespace Utility
                     ' Values stay A3, B4 and A4 in every market; only America changes the labels
                     ' to Ledger, Legal and Letter. A stored value therefore does not change when
                     ' the market area does.
-                    Case DataObjectV345.Device.Common.CEnumDefine.MarketAreaType.America
+                    Case DataObjectV345.Device.Common.CEnumDefine.MarketAreaType.NorthAmerica
                         .Add(New CComboBoxListItem("A3", Library.CResource.GetResource("Ifax_Paper_Ledger")))
                         .Add(New CComboBoxListItem("B4", Library.CResource.GetResource("Ifax_Paper_Legal")))
                         .Add(New CComboBoxListItem("A4", Library.CResource.GetResource("Ifax_Paper_Letter")))

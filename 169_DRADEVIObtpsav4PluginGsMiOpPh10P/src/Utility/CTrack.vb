@@ -52,7 +52,7 @@ Namespace Utility
         ''' wins. On failure it sets EditFlag, puts a resource key in strErrorResource and returns
         ''' False.
         ''' </summary>
-        Public Shared Function Validator(ByVal objAuthSetting As CAuthSetting, _
+        Public Shared Function Validator(ByVal objAuthSetting As DataObjectV345.Device.UserAuth.CAuthSetting, _
                                        ByVal objSecurity As Device.AdminSetting.Permanent.CSecurity, _
                                        ByRef objTrackInfo As CTrackInfo, _
                                        ByVal intListIndex As Integer, _
@@ -65,7 +65,7 @@ Namespace Utility
             If Not Validater.Execute(objAuthSetting, objTrackInfo.TrackSetting) Then
                 '追加が検証に失敗した場合
 
-                objTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.Add_Error
+                objTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.OnError
                 ' ErrorStatus and ErrorFormatPatternValue are shared Validater state, so they must
                 ' be read straight after Execute.
                 strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
@@ -76,7 +76,7 @@ Namespace Utility
             If Not SecurityValidator(objTrackInfo, objSecurity) Then
                 ' Marks the password as the failing item, so the error can be tied to that field.
                 Validater.ErrorItem_TRACK_SETTING = TRACK_SETTING.TrackPassword
-                objTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.Add_Error
+                objTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.OnError
                 strErrorResource = "Error_PasswordAgreement"
                 Return False
             End If
@@ -84,7 +84,7 @@ Namespace Utility
             '重複検証
             If IsDuplicate(objTrackInfo, intListIndex, objTrackCollection, objAuthSetting.TrackMode.TrackType) Then
                 '重複している場合
-                objTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.Duplicate_Error
+                objTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
                 ' The reported field follows the same track-type rule that IsDuplicate uses to
                 ' pick its key.
@@ -110,7 +110,7 @@ Namespace Utility
         ''' Only entries flagged Add are validated. The Boolean result is discarded, and the outcome
         ''' is left in each entry's EditFlag.
         ''' </summary>
-        Public Shared Sub ImportDataValidator(ByVal objAuthSetting As CAuthSetting, _
+        Public Shared Sub ImportDataValidator(ByVal objAuthSetting As DataObjectV345.Device.UserAuth.CAuthSetting, _
                                        ByVal objSecurity As Device.AdminSetting.Permanent.CSecurity, _
                                        ByVal objTrackCollection As CTrackInfoCollection)
 
@@ -121,7 +121,7 @@ Namespace Utility
             For Each objTrackInfo In objTrackCollection
                 '変更されたデータの判断
                 Select Case objTrackInfo.EditFlag
-                    Case Common.CEnumDefine.EEditFlag.Add
+                    Case Common.CEnumDefine.EEditFlag.Appended
                         If Not objTrackInfo Is Nothing Then
                             Call InitLimitValue(objTrackInfo.TrackSetting)
                         End If
@@ -147,7 +147,7 @@ Namespace Utility
         '''    再帰呼び出しする場合、再帰する回数だけ検証をしてしまい
         '''    要らないエラーが発生します。
         ''' </remarks>
-        Public Shared Sub AllValidator(ByVal objAuthSetting As CAuthSetting, _
+        Public Shared Sub AllValidator(ByVal objAuthSetting As DataObjectV345.Device.UserAuth.CAuthSetting, _
                                        ByVal objSecurity As Device.AdminSetting.Permanent.CSecurity, _
                                        ByVal objTrackCollection As CTrackInfoCollection, _
                                        ByVal objOriginalTrackCollection As CTrackInfoCollection)
@@ -165,7 +165,7 @@ Namespace Utility
                     End If
 
                     '変更されたデータの判断
-                    If .Item(intIndex).EditFlag <> Device.Common.CEnumDefine.EEditFlag.Delete Then
+                    If .Item(intIndex).EditFlag <> Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         '追加編集検証
                         If Validator(objAuthSetting, _
                                      objSecurity, _
@@ -178,16 +178,16 @@ Namespace Utility
                             ' original entries, index 5 and above get Add.
                             If intIndex > objOriginalTrackCollection.Count - 1 Then
                                 'データ数がオリジナルより多い場合は新規扱い
-                                .Item(intIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.Add
+                                .Item(intIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                             ' The comparison is by position, so moving entries around marks them
                             ' Update even when their content is unchanged.
                             ElseIf .Item(intIndex).Equals(objOriginalTrackCollection(intIndex)) Then
                                 'オリジナルデータと比較し、同じ場合は編集なし
-                                .Item(intIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange
+                                .Item(intIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                             Else
                                 'オリジナルデータと比較し値が異なる場合は編集扱い
                                 '本来の編集(Edit)フラグ判定は重複検証でも行うため
-                                .Item(intIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.Update
+                                .Item(intIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                             End If
                         End If
                     End If
@@ -323,7 +323,7 @@ Namespace Utility
                 Dim objTrackInfo As New CTrackInfo
 
                 With objTrackInfo
-                    .EditFlag = Device.Common.CEnumDefine.EEditFlag.Add
+                    .EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                     ' The converter fills the new object's TrackSetting in place.
                     Call DataConvertV345.UnityToUnity.V20toV345.UserAuth.CTrack.ConvertTrackSetting(objFromData(i).TrackSetting, .TrackSetting)
                     ' Switches on black-and-white print, color print and color send for every
@@ -354,7 +354,7 @@ Namespace Utility
 
             For i As Integer = 0 To objFromData.Count - 1
 
-                objFromData(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Add
+                objFromData(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                 ' With blnDoEnableInit set, the counters are kept and only the print and send
                 ' permissions are switched on. The counters are zeroed only when it is not set.
                 If blnDoEnableInit Then

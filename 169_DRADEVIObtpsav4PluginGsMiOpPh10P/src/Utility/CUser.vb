@@ -72,7 +72,7 @@ Namespace Utility
 			If Define.Validater.Execute(objUserInfo.AuthUserSetting) = False Then
 				' ErrorStatus and ErrorFormatPatternValue describe the Execute call just made, so
 				' nothing that runs the validater again may come between.
-				objUserInfo.EditFlag = CEnumDefine.EEditFlag.EditError
+				objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnError
 				strErrorResource = CValidateError.ToResource(Define.Validater.ErrorStatus, Define.Validater.ErrorFormatPatternValue)
 				Return False
 			End If
@@ -84,7 +84,7 @@ Namespace Utility
 				' The password rule applies only when the device does not authenticate against a
 				' server.
 				Define.Validater.ErrorItem_AUTH_USER_SETTING = Define.Constant.Fixed.AUTH_USER_SETTING.[Password]
-				objUserInfo.EditFlag = CEnumDefine.EEditFlag.EditError
+				objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnError
 				strErrorResource = "Error_PasswordAgreement"
 				Return False
 			End If
@@ -104,7 +104,7 @@ Namespace Utility
 							End If
 						Next
 						If blnFindt = False Then
-							objUserInfo.EditFlag = CEnumDefine.EEditFlag.EditError
+							objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnError
 							strErrorResource = "ValidateError_TrackNameNoEntry"
 							Return False
 						End If
@@ -147,7 +147,7 @@ Namespace Utility
 				' BinarySearch returns a negative value when the name is absent, so any index of 0
 				' or more is a clash.
 				If index > -1 Then
-					objUserInfo.EditFlag = CEnumDefine.EEditFlag.DuplicateError
+					objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnErrorDuplicate
 					strErrorResource = "ValidateError_UserNameDuplicated"
 					Return False
 				End If
@@ -295,7 +295,7 @@ Namespace Utility
 			For Each objUserInfo As DataObjectV345.Device.UserAuth.CUserInfo In objUserCollection
 				Select Case objUserInfo.EditFlag
 					'インポートデータは全て'ADD'の扱い
-					Case CEnumDefine.EEditFlag.Add
+					Case CEnumDefine.EEditFlag.Appended
 						' Limits are normalised before validating, so a limit that is switched off
 						' is checked as "0".
 						If objUserInfo IsNot Nothing Then
@@ -381,7 +381,7 @@ Namespace Utility
 					'-----------------------------------------------------------------
 					'バリデートチェック実行 (または、削除済の場合、バリデートチェックせず)
 					'-----------------------------------------------------------------
-					If .Item(intIndex).EditFlag = CEnumDefine.EEditFlag.Delete Then
+					If .Item(intIndex).EditFlag = CEnumDefine.EEditFlag.Deleted Then
 						'-----------------------------------------------------------------
 						'削除済の場合、バリデートチェック処理せず
 						'-----------------------------------------------------------------
@@ -395,15 +395,15 @@ Namespace Utility
 							'-----------------------------------------------------------------
 							If intIndex > objOriginalUserCollection.Count - 1 Then
 								'追加された場合
-								objUserCollection.Item(intIndex).EditFlag = CEnumDefine.EEditFlag.Add
+								objUserCollection.Item(intIndex).EditFlag = CEnumDefine.EEditFlag.Appended
 							Else
 								'オリジナルデータと比較し、変更があったか判定
 								If objUserCollection.Item(intIndex).Equals(objOriginalUserCollection.Item(intIndex)) Then
 									'変更なし
-									objUserCollection.Item(intIndex).EditFlag = CEnumDefine.EEditFlag.NoEdit
+									objUserCollection.Item(intIndex).EditFlag = CEnumDefine.EEditFlag.Registered
 								Else
 									'変更された場合
-									objUserCollection.Item(intIndex).EditFlag = CEnumDefine.EEditFlag.Edit
+									objUserCollection.Item(intIndex).EditFlag = CEnumDefine.EEditFlag.Modified
 								End If
 
 							End If
@@ -586,7 +586,7 @@ Namespace Utility
 				'''''''''''''''''''''''''''''''''''''''''''''
 				'編集フラグの更新
 				'''''''''''''''''''''''''''''''''''''''''''''
-				objFromData.Item(intIndex).EditFlag = CEnumDefine.EEditFlag.Add
+				objFromData.Item(intIndex).EditFlag = CEnumDefine.EEditFlag.Appended
 
 				'---------------------------------------------------------------
 				'リファレンスグループリストの初期化

@@ -1,4 +1,4 @@
-' Plug-in 171 compiles this file too, with ICARUSPH10PLUGIN defined.
+' Plug-ins 171 and 169 compile this file too, with ICARUSPH10PLUGIN or GSMIOPPH10PLUGIN defined.
 Imports System.IO
 
 Namespace Library
@@ -16,6 +16,8 @@ Namespace Library
         ''' </summary>
 #If ICARUSPH10PLUGIN Then
         Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin."
+#ElseIf GSMIOPPH10PLUGIN Then
+        Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin."
 #Else
         Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin."
 #End If

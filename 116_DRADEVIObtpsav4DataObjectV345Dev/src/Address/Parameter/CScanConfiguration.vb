@@ -238,6 +238,10 @@ Namespace Address.Parameter
             End Set
         End Property
         ''' <summary>
+        ''' How the scanned pages are output: one of the OutputPageMode constants.
+        ''' </summary>
+        Public Property OutputPageMode() As String = OutputPageMode_AllPage
+        ''' <summary>
         ''' ä¸¡é¢
         ''' </summary>
         Public Property DuplexMode() As String
@@ -637,6 +641,7 @@ Namespace Address.Parameter
             With ScanConfigInfo
                 .WithPrint = Me.WithPrint.Copy
                 .DuplexMode = Me.DuplexMode
+                .OutputPageMode = Me.OutputPageMode
                 .CoverAndDuplex = Me.CoverAndDuplex
                 .DividedReading = Me.DividedReading
                 ' This goes through the getter. An empty Thick, NegPosReverse or NoImageAreaErase

@@ -749,13 +749,13 @@ Namespace GUI.Main
 
                     ' A new plugin object is created on every call, just to ask IsInstalled. When
                     ' that answer is False, control falls out of the Select to the final False.
-                    With New Library.UserAuth.CICCardPlugin()
+                    With New bt.Library.UserAuth.CICCardPlugin()
                         If .IsInstalled() Then
                             Return True
                         End If
                     End With
 
-                Case DataObjectV345.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PLUGIN_FeLiCa
+                Case DataObjectV345.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
 
                     ' For PLUGIN_FeLiCa no installation is checked. The view's plugin mode alone
                     ' decides.
@@ -767,23 +767,23 @@ Namespace GUI.Main
 
                 Case DataObjectV345.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HID
 
-                    With New Library.UserAuth.CHIDCardPlugin()
+                    With New bt.Library.UserAuth.CHIDCardPlugin()
                         If .IsInstalled() Then
                             Return True
                         End If
                     End With
 
-                Case DataObjectV345.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PLUGIN_UCARD_FCFC
+                Case DataObjectV345.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
 
-                    With New Library.UserAuth.CFcfCampusCardPlugin()
+                    With New bt.Library.UserAuth.CFcfCampusCardPlugin()
                         If .IsInstalled() Then
                             Return True
                         End If
                     End With
 
-                Case DataObjectV345.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PLUGIN_UCARD_FCFG
+                Case DataObjectV345.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
 
-                    With New Library.UserAuth.CFcfGenericCardPlugin()
+                    With New bt.Library.UserAuth.CFcfGenericCardPlugin()
                         If .IsInstalled() Then
                             Return True
                         End If
@@ -791,23 +791,23 @@ Namespace GUI.Main
 
                 Case DataObjectV345.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.SSFC
 
-                    With New Library.UserAuth.CSsfcCard()
+                    With New bt.Library.UserAuth.CSsfcCard()
                         If .IsInstalled() Then
                             Return True
                         End If
                     End With
 
-                Case DataObjectV345.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PLUGIN_MIFARE_PID
+                Case DataObjectV345.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
 
-                    With New Library.UserAuth.CMifarePidCardPlugin()
+                    With New bt.Library.UserAuth.CMifarePidCardPlugin()
                         If .IsInstalled() Then
                             Return True
                         End If
                     End With
 
-                Case DataObjectV345.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PLUGIN_LEGIC_PID
+                Case DataObjectV345.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
 
-                    With New Library.UserAuth.CLegicPidCardPlugin()
+                    With New bt.Library.UserAuth.CLegicPidCardPlugin()
                         If .IsInstalled() Then
                             Return True
                         End If

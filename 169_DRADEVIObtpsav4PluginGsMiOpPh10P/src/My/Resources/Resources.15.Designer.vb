@@ -5,7 +5,6 @@ Namespace My.Resources
     '''</summary>
     Friend Module Resources
         
-        Private resourceCulture As Global.System.Globalization.CultureInfo
         
         '''<summary>
         '''  Looks up a localized string similar to 書き込み済み.

@@ -1,5 +1,4 @@
-Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
-
+' Plug-in 169 compiles this file too.
 Namespace GUI.UserComponent
     ''' <summary>
     ''' A radio button of the plugin's own controls (UCtl*), which set their texts themselves:
@@ -16,9 +15,9 @@ Namespace GUI.UserComponent
                 parent = parent.Parent
             Loop
             If parent IsNot Nothing Then key = parent.GetType().FullName & "." & key
-            Dim text As String = CResource.GetResource(key, "", "")
+            Dim text As String = Library.CResource.GetResource(key, "", "")
             If Not String.IsNullOrEmpty(text) Then target.Text = text
-            Dim tip As String = CResource.GetResource(key & ".ToolTip", "", "")
+            Dim tip As String = Library.CResource.GetResource(key & ".ToolTip", "", "")
             If objToolTip IsNot Nothing AndAlso Not String.IsNullOrEmpty(tip) Then objToolTip.SetToolTip(target, tip)
         End Sub
 

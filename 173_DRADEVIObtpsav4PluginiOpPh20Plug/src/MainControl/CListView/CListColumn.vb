@@ -1,4 +1,10 @@
+' Plug-in 169 compiles this file too, with GSMIOPPH10PLUGIN defined: there CListView is its list-view class, which holds the column classes.
+#If GSMIOPPH10PLUGIN Then
+Namespace MainControl
+Partial Public Class CListView
+#Else
 Namespace MainControl.CListView
+#End If
 
     ''' <summary>
     ''' ListView Column class
@@ -168,4 +174,7 @@ Namespace MainControl.CListView
 #End Region
 
     End Class
+#If GSMIOPPH10PLUGIN Then
+End Class
+#End If
 End Namespace

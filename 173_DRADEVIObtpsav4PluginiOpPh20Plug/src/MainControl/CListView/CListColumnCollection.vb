@@ -1,4 +1,10 @@
+' Plug-in 169 compiles this file too, with GSMIOPPH10PLUGIN defined: there CListView is its list-view class, which holds the column classes.
+#If GSMIOPPH10PLUGIN Then
+Namespace MainControl
+Partial Public Class CListView
+#Else
 Namespace MainControl.CListView
+#End If
 
     ''' <summary>
     ''' Collection of CListColumn
@@ -89,4 +95,7 @@ Namespace MainControl.CListView
 
     End Class
 
+#If GSMIOPPH10PLUGIN Then
+End Class
+#End If
 End Namespace

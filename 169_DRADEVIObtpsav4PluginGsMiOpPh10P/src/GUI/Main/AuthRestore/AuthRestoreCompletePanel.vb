@@ -66,13 +66,14 @@ Public Class AuthRestoreCompletePanel
 			Else
 				If m_AuthRestoreSetting.EndWithSuccess = False Then
 
-					' These SDK error codes hide the log button. All other failures show it.
+					' These SDK error codes hide the log button. All other failures show it. (SdkLib V345 names
+					' none of the numbered codes: these are the five the sibling plug-ins hide the button for.)
 					Select Case m_AuthRestoreSetting.LastErrorInfo
-						Case CSdkSequence.ESDKLIBERROR.SDKLIB_ERROR_COUNT_513 _
-					  , CSdkSequence.ESDKLIBERROR.SDKLIB_ERROR_COUNT_514 _
-					  , CSdkSequence.ESDKLIBERROR.SDKLIB_ERROR_COUNT_515 _
-					  , CSdkSequence.ESDKLIBERROR.SDKLIB_ERROR_COUNT_516 _
-					  , CSdkSequence.ESDKLIBERROR.SDKLIB_ERROR_COUNT_517
+						Case CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHDATA _
+					  , CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHSERVER _
+					  , CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE _
+					  , CSdkSequence.ESDKLIBERROR.CONFLICT_SECURITY_MODE _
+					  , CSdkSequence.ESDKLIBERROR.CONFLICT_MARKETAREA
 							btnLog_Acs.Visible = False
 						Case Else
 							btnLog_Acs.Visible = True

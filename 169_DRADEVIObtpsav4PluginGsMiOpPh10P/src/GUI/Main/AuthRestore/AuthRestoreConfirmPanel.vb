@@ -106,19 +106,19 @@ Partial Public Class AuthRestoreConfirmPanel
 			Case CAuthSetting.EAuthModeSimple.None
 				Return False
 
-			Case CAuthSetting.EAuthModeSimple.Card
+			Case CAuthSetting.EAuthModeSimple.TrackAccount
 				Return False
 
-			Case CAuthSetting.EAuthModeSimple.CardAndPIN
+			Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
 				Return False
 
-			Case CAuthSetting.EAuthModeSimple.Pin
+			Case CAuthSetting.EAuthModeSimple.UserAuth
 				Return True
 
-			Case CAuthSetting.EAuthModeSimple.UserNameAndPIN
+			Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
 				Return True
 
-			Case CAuthSetting.EAuthModeSimple.ExtServer
+			Case CAuthSetting.EAuthModeSimple.MiddleServer
 				Return False
 
 			Case Else
@@ -136,19 +136,19 @@ Partial Public Class AuthRestoreConfirmPanel
 			Case CAuthSetting.EAuthModeSimple.None
 				Return False
 
-			Case CAuthSetting.EAuthModeSimple.Card
+			Case CAuthSetting.EAuthModeSimple.TrackAccount
 				Return True
 
-			Case CAuthSetting.EAuthModeSimple.CardAndPIN
+			Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
 				Return True
 
-			Case CAuthSetting.EAuthModeSimple.Pin
+			Case CAuthSetting.EAuthModeSimple.UserAuth
 				Return False
 
-			Case CAuthSetting.EAuthModeSimple.UserNameAndPIN
+			Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
 				Return True
 
-			Case CAuthSetting.EAuthModeSimple.ExtServer
+			Case CAuthSetting.EAuthModeSimple.MiddleServer
 				Return False
 
 			Case Else
@@ -198,6 +198,30 @@ Partial Public Class AuthRestoreConfirmPanel
 		Return name
 
 	End Function
+
+#Region "リストア内容"
+	''' <summary>
+	''' Lists what the restore writes: the auth mode, and the count of users and of tracks where
+	''' the mode uses them.
+	''' </summary>
+	Private Sub setListView()
+		Dim objAuthentication As CAuthentication = Me.m_AuthRestoreSetting.Device.DeviceData.Authentication
+		Dim intMax, intEntry, intEmpty, intError As Integer
+
+		Me.lstRestoreData.Columns.Add("", 220)
+		Me.lstRestoreData.Columns.Add("", 320)
+		Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("ListColumn_AuthModeSetting", "", ""), CWizardResource.GetAuthModeDisplayExpression(objAuthentication.AuthSetting)}))
+		If Me.IsAuthSettingNone(objAuthentication.AuthSetting) Then Return
+		If Me.DoUserSetting(objAuthentication.AuthSetting) Then
+			Utility.CUser.DataCount(objAuthentication, intMax, intEntry, intEmpty, intError)
+			Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("GUI.Main.AuthRestore.UserCount", "", ""), intEntry.ToString()}))
+		End If
+		If Me.DoTrackSetting(objAuthentication.AuthSetting) Then
+			Utility.CTrack.DataCount(objAuthentication, intMax, intEntry, intEmpty, intError)
+			Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("GUI.Main.AuthRestore.TrackCount", "", ""), intEntry.ToString()}))
+		End If
+	End Sub
+#End Region
 
 End Class
 End Namespace

@@ -19,20 +19,20 @@ Namespace GUI.Main.AuthRestore
         ''' <param name="objAuthSetting"></param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Shared Function GetAuthModeDisplayExpression(objAuthSetting As CAuthSetting) As String
+        Public Shared Function GetAuthModeDisplayExpression(objAuthSetting As DataObjectV345.Device.UserAuth.CAuthSetting) As String
             ' IDandPass maps to an empty string, the same as any mode not listed here.
             Select Case objAuthSetting.SimpleAuthenticateMode
-                Case CAuthSetting.EAuthModeSimple.None
+                Case DataObjectV345.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                     Return CResource.GetResource("AuthModeSimple_None", "", "")
-                Case CAuthSetting.EAuthModeSimple.TrackAccount
+                Case DataObjectV345.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                     Return CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
-                Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
+                Case DataObjectV345.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
-                Case CAuthSetting.EAuthModeSimple.UserAuth
+                Case DataObjectV345.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     Return CResource.GetResource("AuthModeSimple_UserAuth", "", "")
-                Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
+                Case DataObjectV345.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-                Case CAuthSetting.EAuthModeSimple.IDandPass
+                Case DataObjectV345.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
                     Return ""
                 Case Else
                     Return ""

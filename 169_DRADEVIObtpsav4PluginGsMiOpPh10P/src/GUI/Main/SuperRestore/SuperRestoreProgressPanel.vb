@@ -200,6 +200,24 @@ Public Class SuperRestoreProgressPanel
     End Sub
 
     ''' <summary>
+    ''' The start timer's first tick: stops that timer, joins the sequence's progress events to
+    ''' this page, runs the restore on its own thread and starts the progress timer.
+    ''' </summary>
+    Private Sub startByTimer(ByVal state As Object)
+        If m_Started Then Return
+        m_Started = True
+        m_StartTimer.Change(-1, -1)
+        ComExecutable.Parent = Me.FindForm()
+        AddHandler ComExecutable.NextProgress, AddressOf OnNextProgress
+        AddHandler ComExecutable.PauseProgress, AddressOf OnPauseProgress
+        AddHandler ComExecutable.TakEnd, AddressOf TaskEnd
+        myThread = New Threading.Thread(AddressOf ComExecutable.Execute)
+        myThread.IsBackground = True
+        myThread.Start()
+        m_ProgressTimer = New Threading.Timer(AddressOf progressByTimer, Nothing, 0, TIMER_INTERVAL)
+    End Sub
+
+    ''' <summary>
     '''   プログレスバーの状態変更
     ''' </summary>
     ''' <param name="onOff">True,false</param>

@@ -517,7 +517,7 @@ Public Class MfpProgramKeySetting
     ''' <value>オブジェクトIndex</value>
     ''' <remarks>
     ''' </remarks>
-    Default Private Property [GetObject](ByVal intObjectIndex As Integer) As CProgramKey
+    Private Property [GetObject](ByVal intObjectIndex As Integer) As CProgramKey
         Get
             ' Indexed by collection index (a row's Tag), not by list row. The setter replaces the
             ' object held by the device data.

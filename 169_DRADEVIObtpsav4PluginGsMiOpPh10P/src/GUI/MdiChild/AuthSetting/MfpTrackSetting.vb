@@ -126,17 +126,17 @@ Public Class MfpTrackSetting
                 Case 6
                     '合計
                     Return m_ParameterInfo.GetCounterLimit(.TrackSetting.TotalPrint.IsLimitOn, .TrackSetting.TotalPrint.Limit, _
-                                                           .TrackCounter.TotalCounter)
+                                                           .TrackCounter.TotalCounter(False))
 
                 Case 7
                     'カラー
                     Return m_ParameterInfo.GetCounterLimit(.TrackSetting.ColorPrint.IsLimitOn, .TrackSetting.ColorPrint.Limit, _
-                                                           .TrackCounter.ColorCounter)
+                                                           .TrackCounter.ColorCounter(New DataObjectV345.Device.UserAuth.Parameter.CUserAndTrack))
 
                 Case 8
                     '白黒
                     Return m_ParameterInfo.GetCounterLimit(.TrackSetting.BwPrint.IsLimitOn, .TrackSetting.BwPrint.Limit, _
-                                                           .TrackCounter.BwCounter)
+                                                           .TrackCounter.BwCounter(New DataObjectV345.Device.UserAuth.Parameter.CUserAndTrack))
 
                 Case 9
                     'パスワード
@@ -336,7 +336,7 @@ Public Class MfpTrackSetting
             objTrackInfo.IsDisplayValue = False
             ' While the dialog is open the item is NewPast with IsDisplayValue off. It becomes
             ' NewRegist and visible only on OK, just before it is added to the collection.
-            objTrackInfo.EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NewPast
+            objTrackInfo.EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
             With frmEdit
                 ' The new track is appended, so its index will be the current row count.
@@ -348,7 +348,7 @@ Public Class MfpTrackSetting
                 .TrackBoxCount = 0
                 If .ShowDialog() = DialogResult.OK Then
                     '-------------データ追加
-                    .EditTrackInfo.EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NewRegist
+                    .EditTrackInfo.EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
                     .EditTrackInfo.IsDisplayValue = True
                     m_DeviceInfo.DeviceData.Authentication.TrackCollection.Add(.EditTrackInfo)
                     '-------------データ追加 END
@@ -490,12 +490,12 @@ Public Class MfpTrackSetting
                                     objTrack, _
                                     intListIndex, _
                                     m_DeviceInfo.DeviceData.Authentication.TrackCollection, strTrackPassword) Then
-                objTrack.EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Error
+                objTrack.EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
             ElseIf intListIndex + 1 > Me.GetOriginalCollection().Count Then
                 '新規データ
-                objTrack.EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NewRegist
+                objTrack.EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
             ElseIf objTrack.Equals(Me.GetOriginalInfo(intListIndex)) Then
-                objTrack.EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Indication
+                objTrack.EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
             Else
                 objTrack.EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
             End If
@@ -589,7 +589,7 @@ Public Class MfpTrackSetting
                 '新規にしないとエラーがそのまま残る
                 objOriginal = New DataObjectV345.Device.UserAuth.CTrackInfo
                 objOriginal.SetDefault()
-            ElseIf Me.GetObject(intListIndex).EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NewRegist Then
+            ElseIf Me.GetObject(intListIndex).EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended Then
                 objOriginal = New DataObjectV345.Device.UserAuth.CTrackInfo
                 objOriginal.SetDefault()
             Else
@@ -605,9 +605,9 @@ Public Class MfpTrackSetting
                 ' gives NewRegist, unchanged gives Indication, otherwise Modified.
                 If intListIndex + 1 > Me.GetOriginalCollection.Count Then
                     '新規データ
-                    .EditTrackInfo.EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NewRegist
+                    .EditTrackInfo.EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
                 ElseIf .EditTrackInfo.Equals(Me.GetOriginalInfo(intListIndex)) Then
-                    .EditTrackInfo.EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Indication
+                    .EditTrackInfo.EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
                 Else
                     .EditTrackInfo.EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
@@ -910,8 +910,8 @@ Public Class MfpTrackSetting
         For Each lvwTrackList In lstTrack.SelectedItems
 
             Select Case GetObject(GetObjectIndex(lvwTrackList)).EditFlag
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Error, _
-                     DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Error_Delete
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError, _
+                     DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return True
 
                 Case Else
@@ -1432,7 +1432,7 @@ Public Class MfpTrackSetting
                     intIndexAtList = .Count - 1
                     '付与項目
                     strID = m_DeviceInfo.DeviceData.Authentication.TrackCollection.Count.ToString
-                    editFlg = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NewRegist
+                    editFlg = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
 
                 Else
                     '----------現ポジションを上書き
@@ -1459,7 +1459,7 @@ Public Class MfpTrackSetting
                                          .Item(intIndexAtList), _
                                          intIndexAtList, _
                                          m_DeviceInfo.DeviceData.Authentication.TrackCollection, strTrackPassword) Then
-                    .Item(intIndexAtList).EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Error
+                    .Item(intIndexAtList).EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
                 End If
             End With
             ' After an append intInsertIndex is -1, so the next search starts again at row 0.
@@ -1583,14 +1583,14 @@ Public Class MfpTrackSetting
                                 objOrgUser = m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(.AuthUserSetting.AuthNo)).Copy
 
                                 '編集中の場合
-                                If .EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Indication Then
+                                If .EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered Then
                                     If Not ((objOrgUser Is Nothing) OrElse (.Equals(objOrgUser))) Then
                                         .EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
                                     End If
                                 ElseIf .EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified Then
                                     'オリジナルと同値ならば
                                     If Not (objOrgUser Is Nothing) AndAlso .Equals(objOrgUser) Then
-                                        .EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Indication
+                                        .EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
                                     End If
                                 End If
                             End If

@@ -329,7 +329,7 @@ Public Class MfpUserSetting
                 If .ShowDialog = DialogResult.OK Then
                     ' The new user is always added as Entry and made visible before it goes into
                     ' the collection.
-                    .EditUserInfo.EditFlag = EEditFlag.Entry
+                    .EditUserInfo.EditFlag = EEditFlag.Appended
                     .EditUserInfo.IsDisplayValue = True
                     m_DeviceInfo.DeviceData.Authentication.UserCollection.Add(.EditUserInfo)
                     intIndex = GetDataCount()
@@ -489,13 +489,13 @@ Public Class MfpUserSetting
                                            CUser.IsVisibleTrackSetting(m_DeviceInfo),
                                            strMessage,
                                            m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting) Then
-                objUserInfo.EditFlag = EEditFlag.AttentionEntry
+                objUserInfo.EditFlag = EEditFlag.OnError
             ElseIf intSelectedIndex + 1 > GetOriginalCollection.Count Then
-                objUserInfo.EditFlag = EEditFlag.Entry
+                objUserInfo.EditFlag = EEditFlag.Appended
             ElseIf objUserInfo.Equals(Me.GetOriginalInfo(intSelectedIndex)) Then
-                objUserInfo.EditFlag = EEditFlag.Normal
+                objUserInfo.EditFlag = EEditFlag.Registered
             Else
-                objUserInfo.EditFlag = EEditFlag.Modify
+                objUserInfo.EditFlag = EEditFlag.Modified
             End If
 
         Next
@@ -601,7 +601,7 @@ Public Class MfpUserSetting
                 objOriginal = New CUserInfo
                 objOriginal.SetDefault()
             Else
-                If Me.GetObject(intIndex).EditFlag = EEditFlag.Entry Then
+                If Me.GetObject(intIndex).EditFlag = EEditFlag.Appended Then
                     objOriginal = New CUserInfo
                     objOriginal.SetDefault()
                 Else
@@ -619,12 +619,12 @@ Public Class MfpUserSetting
                 ' An index past the end of the baseline collection means the user was added in
                 ' this session.
                 If intIndex + 1 > Me.GetOriginalCollection.Count Then
-                    .EditUserInfo.EditFlag = EEditFlag.Entry
+                    .EditUserInfo.EditFlag = EEditFlag.Appended
                 Else
                     If .EditUserInfo.Equals(Me.GetOriginalInfo(intIndex)) Then
-                        .EditUserInfo.EditFlag = EEditFlag.Normal
+                        .EditUserInfo.EditFlag = EEditFlag.Registered
                     Else
-                        .EditUserInfo.EditFlag = EEditFlag.Modify
+                        .EditUserInfo.EditFlag = EEditFlag.Modified
                     End If
                 End If
 
@@ -727,7 +727,7 @@ Public Class MfpUserSetting
                         lstUser.Items(index).Remove()
                     Else
                         '新規アイテムはAuthNoをのこしておく
-                        .EditFlag = EEditFlag.Delete
+                        .EditFlag = EEditFlag.Deleted
                         .AuthUserSetting.AuthNo = estr
                     End If
                 End With
@@ -787,7 +787,7 @@ Public Class MfpUserSetting
 
     '対象データの操作
     '指定されたオブジェクトインデックスのデータの取得と指定
-    Default Private Property GetObject(ByVal intObjectIndex As Integer) As CUserInfo
+    Private Property GetObject(ByVal intObjectIndex As Integer) As CUserInfo
         Get
             Return m_DeviceInfo.DeviceData.Authentication.UserCollection.Item(intObjectIndex)
         End Get
@@ -895,7 +895,7 @@ Public Class MfpUserSetting
         Dim localItemList As ListViewItem
         For Each localItemList In lstUser.SelectedItems
             Select Case Me.GetObject(GetObjectIndex(localItemList)).EditFlag
-                Case EEditFlag.AttentionEntry, EEditFlag.Error
+                Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
                     Return True
             End Select
         Next
@@ -1266,7 +1266,7 @@ Public Class MfpUserSetting
                 ' A newly appended user takes the new collection size as its AuthNo. For example,
                 ' a collection of 7 grows to 8 and the user gets "8".
                 strAuthNo = m_DeviceInfo.DeviceData.Authentication.UserCollection.Count.ToString
-                objEditFlag = EEditFlag.Entry
+                objEditFlag = EEditFlag.Appended
             Else
                 'リストビューにコピーデータが存在する
                 'データの上書き
@@ -1275,7 +1275,7 @@ Public Class MfpUserSetting
                 ' An overwritten row keeps its own AuthNo, so the pasted copy takes over that
                 ' row's number instead of bringing the number from the clipboard.
                 strAuthNo = m_DeviceInfo.DeviceData.Authentication.UserCollection.Item(j).AuthUserSetting.AuthNo
-                objEditFlag = EEditFlag.Modify
+                objEditFlag = EEditFlag.Modified
 
                 m_DeviceInfo.DeviceData.Authentication.UserCollection.Item(j) = objUserInfoCollection.Item(i).Copy
 
@@ -1301,7 +1301,7 @@ Public Class MfpUserSetting
                                                strMessage,
                                                m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting) Then
                     '要注意項目が存在する場合
-                    m_DeviceInfo.DeviceData.Authentication.UserCollection.Item(j).EditFlag = EEditFlag.AttentionEntry
+                    m_DeviceInfo.DeviceData.Authentication.UserCollection.Item(j).EditFlag = EEditFlag.OnError
                 End If
             End With
 
@@ -1455,7 +1455,7 @@ Public Class MfpUserSetting
                     userInfo.UserAuthData.CardType = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.CardAuthSetting.CardType
                     '前の値と異なっていたら、編集フラグを修正対象に設定する
                     If PnlUserInfo IsNot Nothing AndAlso Me.GetOriginalInfo(Me.GetObjectIndex(itemList)).Equals(userInfo) = False Then
-                        userInfo.EditFlag = EEditFlag.Modify
+                        userInfo.EditFlag = EEditFlag.Modified
                     End If
                     '設定した値をリストに設定
                     Me.GetObject(Me.GetObjectIndex(itemList)) = userInfo

@@ -67,21 +67,21 @@ Namespace GUI.MdiChild.DeviceInfo
         ''' </summary>
         Private Function getIconIndex(ByVal currentStatus As CPrinterStatus.EDevicePrinterStatus) As Integer
 			Select Case currentStatus
-				Case CPrinterStatus.EDevicePrinterStatus.オンライン
+				Case CPrinterStatus.EDevicePrinterStatus.Ready
 					Return 0
-				Case CPrinterStatus.EDevicePrinterStatus.オフライン
+				Case CPrinterStatus.EDevicePrinterStatus.Unknown
 					Return 0
-				Case CPrinterStatus.EDevicePrinterStatus.エラー
+				Case CPrinterStatus.EDevicePrinterStatus.Error1
 					Return 2
-				Case CPrinterStatus.EDevicePrinterStatus.故障
+				Case CPrinterStatus.EDevicePrinterStatus.Error2
 					Return 2
-				Case CPrinterStatus.EDevicePrinterStatus.メンテナンス
+				Case CPrinterStatus.EDevicePrinterStatus.Fatal
 					Return 2
-				Case CPrinterStatus.EDevicePrinterStatus.ノーマル
+				Case CPrinterStatus.EDevicePrinterStatus.Attention
 					Return 0
-				Case CPrinterStatus.EDevicePrinterStatus.リブート中
+				Case CPrinterStatus.EDevicePrinterStatus.NotReady
 					Return 1
-				Case CPrinterStatus.EDevicePrinterStatus.ワーニング
+				Case CPrinterStatus.EDevicePrinterStatus.Caution
 					Return 0
 				Case Else
 					Return 0
@@ -93,21 +93,21 @@ Namespace GUI.MdiChild.DeviceInfo
         ''' </summary>
         Private Function getIconIndex(ByVal currentStatus As CScannerStatus.EDeviceScannerStatus) As Integer
             Select Case currentStatus
-                Case CScannerStatus.EDeviceScannerStatus.オンライン
+                Case CScannerStatus.EDeviceScannerStatus.Ready
                     Return 0
-                Case CScannerStatus.EDeviceScannerStatus.オフライン
+                Case CScannerStatus.EDeviceScannerStatus.Unknown
                     Return 0
-                Case CScannerStatus.EDeviceScannerStatus.エラー
+                Case CScannerStatus.EDeviceScannerStatus.Error1
                     Return 2
-                Case CScannerStatus.EDeviceScannerStatus.故障
+                Case CScannerStatus.EDeviceScannerStatus.Error2
                     Return 2
-                Case CScannerStatus.EDeviceScannerStatus.メンテナンス
+                Case CScannerStatus.EDeviceScannerStatus.Fatal
                     Return 2
-                Case CScannerStatus.EDeviceScannerStatus.ノーマル
+                Case CScannerStatus.EDeviceScannerStatus.Attention
                     Return 0
-                Case CScannerStatus.EDeviceScannerStatus.リブート中
+                Case CScannerStatus.EDeviceScannerStatus.NotReady
                     Return 1
-                Case CScannerStatus.EDeviceScannerStatus.ワーニング
+                Case CScannerStatus.EDeviceScannerStatus.Caution
                     Return 0
                 Case Else
                     Return 0

@@ -355,23 +355,23 @@ Namespace GUI.Setting.Authentication
 
                     ' Each item is updated only when its setting value is positive.
                     If mySettingValueTotal > 0 Then
-                        resLimitTotal = SetLimitSetting(.TotalPrint.IsLimitOn, .TotalPrint.Limit, mySettingValueTotal, .TotalPrint.LimitValue, objTrackInfo.TrackCounter.TotalCounter, myLimitMaxTotal, settingFirst)
+                        resLimitTotal = SetLimitSetting(.TotalPrint.IsLimitOn, .TotalPrint.Limit, mySettingValueTotal, .TotalPrint.LimitValue, objTrackInfo.TrackCounter.TotalCounter(False), myLimitMaxTotal, settingFirst)
                     End If
 
                     If mySettingValueColor > 0 Then
-                        resLimitColor = SetLimitSetting(.ColorPrint.IsLimitOn, .ColorPrint.Limit, mySettingValueColor, .ColorPrint.LimitValue, objTrackInfo.TrackCounter.ColorCounter, myLimitMaxColor, settingFirst)
+                        resLimitColor = SetLimitSetting(.ColorPrint.IsLimitOn, .ColorPrint.Limit, mySettingValueColor, .ColorPrint.LimitValue, objTrackInfo.TrackCounter.ColorCounter(New DataObjectV345.Device.UserAuth.Parameter.CUserAndTrack), myLimitMaxColor, settingFirst)
                     End If
 
                     If mySettingValueBw > 0 Then
-                        resLimitBw = SetLimitSetting(.BwPrint.IsLimitOn, .BwPrint.Limit, mySettingValueBw, .BwPrint.LimitValue, objTrackInfo.TrackCounter.BwCounter, myLimitMaxBw, settingFirst)
+                        resLimitBw = SetLimitSetting(.BwPrint.IsLimitOn, .BwPrint.Limit, mySettingValueBw, .BwPrint.LimitValue, objTrackInfo.TrackCounter.BwCounter(New DataObjectV345.Device.UserAuth.Parameter.CUserAndTrack), myLimitMaxBw, settingFirst)
                     End If
 
                 End With
 
                 'いずれかが設定変更された場合
-                If (resLimitTotal Or resLimitColor Or resLimitBw) AndAlso .EditFlag = EEditFlag.NoUpdate Then
+                If (resLimitTotal Or resLimitColor Or resLimitBw) AndAlso .EditFlag = EEditFlag.Registered Then
                     'NoUpdateを切り替え
-                    .EditFlag = EEditFlag.Unknown
+                    .EditFlag = EEditFlag.Modified
                 End If
 
             End With
@@ -410,9 +410,9 @@ Namespace GUI.Setting.Authentication
                 End With
 
                 'いずれかが設定変更された場合
-                If (resLimitTotal Or resLimitColor Or resLimitBw) AndAlso .EditFlag = EEditFlag.NoUpdate Then
+                If (resLimitTotal Or resLimitColor Or resLimitBw) AndAlso .EditFlag = EEditFlag.Registered Then
                     'NoUpdateを切り替え
-                    .EditFlag = EEditFlag.Unknown
+                    .EditFlag = EEditFlag.Modified
                 End If
 
             End With
@@ -481,16 +481,16 @@ Namespace GUI.Setting.Authentication
                 If .IsEntry = False Then Exit Sub
 
                 ' Entries flagged Insert are not marked for counter clearing and keep their flag.
-                If .EditFlag = EEditFlag.Insert Then Exit Sub
+                If .EditFlag = EEditFlag.Appended Then Exit Sub
 
 
                 ' Below, only NoUpdate is moved to Unknown; other flags are kept as they are.
                 .IsExecuteCounterClear = True
 
                 'いずれかが設定変更された場合
-                If .EditFlag = EEditFlag.NoUpdate Then
+                If .EditFlag = EEditFlag.Registered Then
                     'NoUpdateを切り替え
-                    .EditFlag = EEditFlag.Unknown
+                    .EditFlag = EEditFlag.Modified
                 End If
 
 
@@ -506,14 +506,14 @@ Namespace GUI.Setting.Authentication
                 If .IsEntry = False Then Exit Sub
 
                 ' Entries flagged Insert are not marked for counter clearing and keep their flag.
-                If .EditFlag = EEditFlag.Insert Then Exit Sub
+                If .EditFlag = EEditFlag.Appended Then Exit Sub
 
                 .IsExecuteCounterClear = True
 
                 'いずれかが設定変更された場合
-                If .EditFlag = EEditFlag.NoUpdate Then
+                If .EditFlag = EEditFlag.Registered Then
                     'NoUpdateを切り替え
-                    .EditFlag = EEditFlag.Unknown
+                    .EditFlag = EEditFlag.Modified
                 End If
 
             End With

@@ -61,9 +61,9 @@ Public Class UCtlIconListAddress
         Dim iRet As Integer = IMAGE_INDEX_NO_ENTRY
         With objAbbr
             Select Case .EditFlag
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NO_ENTRY
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     iRet = IMAGE_INDEX_NO_ENTRY
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.DELETE
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
                     iRet = IMAGE_INDEX_DELETE
                 Case Else
                     ' Send modes not listed below fall back to the blank icon at index 0.
@@ -78,16 +78,16 @@ Public Class UCtlIconListAddress
                             iRet = IMAGE_INDEX_Fax
                         Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.BOX
                             iRet = IMAGE_INDEX_Box
-                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.INTERNET_FAX
+                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.Ifax
                             iRet = IMAGE_INDEX_Ifax
-                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.NO_ENTRY
+                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.NotRegistered
                             iRet = IMAGE_INDEX_NO_ENTRY
                         ' A program scan mode shows the blank icon rather than an icon of its own.
-                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.PROGRAM_SCAN
+                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.None
                             iRet = IMAGE_INDEX_NO_ENTRY
-                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.SIP_FAX
+                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.SipFax
                             iRet = IMAGE_INDEX_AbbrSipFax
-                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.IP_ADDRESS_FAX
+                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.IPAddressFax
                             iRet = IMAGE_INDEX_AbbrIPAddressFax
                         Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.WEBDAV
                             iRet = IMAGE_INDEX_AbbrWebDav
@@ -107,9 +107,9 @@ Public Class UCtlIconListAddress
         Dim iRet As Integer = IMAGE_INDEX_NO_ENTRY
         With objGroupAbbr
             Select Case .EditFlag
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NO_ENTRY
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     iRet = IMAGE_INDEX_NO_ENTRY
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.DELETE
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
                     iRet = IMAGE_INDEX_DELETE
                 Case Else
                     iRet = IMAGE_INDEX_GroupScan
@@ -126,9 +126,9 @@ Public Class UCtlIconListAddress
         Dim iRet As Integer = IMAGE_INDEX_NO_ENTRY
         With objProgramKey
             Select Case .EditFlag
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NO_ENTRY
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     iRet = IMAGE_INDEX_NO_ENTRY
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.DELETE
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
                     iRet = IMAGE_INDEX_DELETE
                 Case Else
                     Select Case .WhatIsMySendMode()
@@ -142,23 +142,23 @@ Public Class UCtlIconListAddress
                             iRet = IMAGE_INDEX_Fax
                         Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.BOX
                             iRet = IMAGE_INDEX_Box
-                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.INTERNET_FAX
+                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.Ifax
                             iRet = IMAGE_INDEX_Ifax
                         ' An empty program key shows its own placeholder (16), unlike the plain
                         ' blank (0) used for an entry.
-                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.NO_ENTRY
+                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.NotRegistered
                             iRet = IMAGE_INDEX_ProgramNO_ENTRY
                         ' Program scan still maps to the plain blank icon, not to the program
                         ' placeholder.
-                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.PROGRAM_SCAN
+                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.None
                             iRet = IMAGE_INDEX_NO_ENTRY
-                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.SIP_FAX
+                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.SipFax
                             iRet = IMAGE_INDEX_ProgramSipFax
-                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.IP_ADDRESS_FAX
+                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.IPAddressFax
                             iRet = IMAGE_INDEX_ProgramIPAddressFax
-                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.PROGRAM_ABBR
+                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.Abbr
                             iRet = IMAGE_INDEX_ProgramAbbr
-                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.PROGRAM_GROUP
+                        Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.GroupAbbr
                             iRet = IMAGE_INDEX_ProgramGroup
                         Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.WEBDAV
                             iRet = IMAGE_INDEX_ProgramWebDav

@@ -1,4 +1,4 @@
-Namespace GUI.Setting.Address.UserControl
+Namespace GUI.Setting.Authentication.UserControl
 Partial Class UCtlIconListAuth
     Inherits System.Windows.Forms.UserControl
 

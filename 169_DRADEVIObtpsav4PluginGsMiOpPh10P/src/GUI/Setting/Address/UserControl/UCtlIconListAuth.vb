@@ -1,13 +1,46 @@
-Namespace GUI.Setting.Address.UserControl
+Namespace GUI.Setting.Authentication.UserControl
 ''' <summary>
-''' Holds no members; its icon list comes entirely from the designer part.
+''' The icons of the user and track lists, from the designer part, and the icon of an entry.
 ''' </summary>
 Public Class UCtlIconListAuth
 
 #Region "property"
 
+    ''' <summary>The icons of the user and track lists.</summary>
+    Public ReadOnly Property Items() As ImageList
+        Get
+            Return imgAuthSetting
+        End Get
+    End Property
+
 #End Region
 #Region "function"
+
+    ''' <summary>
+    ''' The icon of an entry by its edit state: 0 registered or empty, 1 added, 2 changed,
+    ''' 3 deleted, 4 in error.
+    ''' </summary>
+    Public Shared Function GetImageIndex(ByVal objEditFlag As DataObjectV345.Device.Common.CEnumDefine.EEditFlag) As Integer
+        Select Case objEditFlag
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return 1
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return 2
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return 3
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return 4
+        End Select
+        Return 0
+    End Function
+
+    Public Shared Function GetImageIndex(ByVal objTrackInfo As DataObjectV345.Device.UserAuth.CTrackInfo) As Integer
+        Return GetImageIndex(objTrackInfo.EditFlag)
+    End Function
+
+    Public Shared Function GetImageIndex(ByVal objUserInfo As DataObjectV345.Device.UserAuth.CUserInfo) As Integer
+        Return GetImageIndex(objUserInfo.EditFlag)
+    End Function
 
 #End Region
 End Class

@@ -1,0 +1,175 @@
+Imports PluginDefine = DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+Imports DRADEVIO.bt.psa.v4.BackupV345
+Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device.UserAuth
+Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin
+Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.GUI.Main
+
+''' <summary>
+''' Plug-in 169 as the program drives it (042's OpenDevice: the folders and the device's
+''' management info are set, ConfirmAdmin, then GetDeviceInfoForm, whose window loads the device
+''' when it is shown), against the stand-in device (stubs/OpenApiDevice) started in process with
+''' SdkLibV345.Tests' device-v345.xml.
+''' </summary>
+Public Class Plugin169Tests
+    Implements IDisposable
+
+    Private Const Password As String = "12345678"
+    Private Const CryptoKey As String = "plugin169-tests"
+    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "Plugin169Tests" & Guid.NewGuid().ToString("N"))
+    Private m_Device As OpenApiDevice.DeviceServer
+    Private ReadOnly m_Views As New List(Of Form)
+
+    Public Sub New()
+        Directory.CreateDirectory(m_Folder)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device-v345.xml"), Path.Combine(m_Folder, "device.xml"))
+        m_Device = New OpenApiDevice.DeviceServer(Path.Combine(m_Folder, "device.xml"))
+        m_Device.Start(0)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each view As Form In m_Views
+            view.Dispose()
+        Next
+        m_Device.Stop()
+        Directory.Delete(m_Folder, True)
+    End Sub
+
+    ''' <summary>The plug-in set up as the program sets it up for a device it opens.</summary>
+    Private Function NewPlugin(Optional ByVal localFileName As String = Nothing) As CGsMiOpPh10Plugin
+        Dim plugin As New CGsMiOpPh10Plugin With {.DataFolderPath = m_Folder & Path.DirectorySeparatorChar, .LogFolderPath = m_Folder, .HelpFolderPath = m_Folder, .CryptoKey = CryptoKey, .MessageBoxTitle = "Plugin169Tests"}
+        Dim dmi As New CDeviceManagementInfo With {.HostAddress = "127.0.0.1:" & m_Device.Port, .RegisterName = "stand-in"}
+        ' The address book and the users and tracks (Authority) are read, and a super restore is
+        ' looked for (CONFIGSET_F), nothing else.
+        For Each func As PluginDefine.CEnumDefine.EFunction In [Enum].GetValues(GetType(PluginDefine.CEnumDefine.EFunction)).Cast(Of PluginDefine.CEnumDefine.EFunction).Distinct()
+            Dim config As New CLoadConfig(func)
+            config.DoLoad = (func = PluginDefine.CEnumDefine.EFunction.AddressBook OrElse func = PluginDefine.CEnumDefine.EFunction.Authority OrElse func = PluginDefine.CEnumDefine.EFunction.CONFIGSET_F)
+            dmi.LoadConfigList.Add(config)
+        Next
+        If localFileName IsNot Nothing Then
+            dmi.IsLocalFileManagement = True
+            dmi.LocalFileName = localFileName
+        End If
+        plugin.TargetDeviceManagementInfo = dmi
+        Return plugin
+    End Function
+
+    ''' <summary>
+    ''' Opens the device as the program does after the admin check and shows its window, which
+    ''' loads the device; any dialog on the way is answered with its default button.
+    ''' </summary>
+    Private Function Open(ByVal plugin As CGsMiOpPh10Plugin) As FDeviceView
+        plugin.TargetDeviceManagementInfo.AdminInfo.Password = Password
+        Dim view As FDeviceView = Nothing
+        Answering(Sub() view = Assert.IsType(Of FDeviceView)(plugin.GetDeviceInfoForm()))
+        m_Views.Add(view)
+        Answering(Sub()
+                      view.Show()
+                      Dim until As Date = Date.Now.AddSeconds(30)
+                      Do While view.TargetDevice Is Nothing AndAlso Date.Now < until
+                          Application.DoEvents()
+                      Loop
+                  End Sub, Sub(dialog) TypePassword(dialog, Password))
+        Assert.NotNull(view.TargetDevice)
+        Return view
+    End Function
+
+    Private Shared Function Registered(ByVal abbrs As CAbbrCollection) As IEnumerable(Of String)
+        Return abbrs.Cast(Of CAbbr).Where(Function(a) a.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(a) a.Name).ToList()
+    End Function
+
+    Private Shared Function TrackNames(ByVal view As FDeviceView) As IEnumerable(Of String)
+        Return view.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Select(Function(t) t.TrackSetting.TrackName).ToList()
+    End Function
+
+    <Fact>
+    Public Sub FirstLoadShowsTheAddressBookUsersAndTracks()
+        Dim view As FDeviceView = Open(NewPlugin())
+
+        Assert.Equal({"Sales", "Support", "Accounts"}, Registered(view.TargetDevice.DeviceData.Address.AbbrCollection))
+        Assert.Equal({"alice", "bob"}, view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Where(Function(u) u.AuthUserSetting.UserType = "User").Select(Function(u) u.AuthUserSetting.UserName))
+        Assert.Equal({"Office", "Lab"}, TrackNames(view))
+
+        Dim abbrView As Form = ShowFunction(view, CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Assert.Equal({"Sales", "Support", "Accounts"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text).Where(Function(t) t <> ""))
+    End Sub
+
+    <Fact>
+    Public Sub WrongAdminPasswordIsRefused()
+        Dim plugin As CGsMiOpPh10Plugin = NewPlugin()
+        Dim confirmed As Boolean = True
+        Answering(Sub() confirmed = plugin.ConfirmAdmin("wrong", Nothing))
+        Assert.False(confirmed)
+        Answering(Sub() confirmed = plugin.ConfirmAdmin(Password, Nothing))
+        Assert.True(confirmed)
+    End Sub
+
+    <Fact>
+    Public Sub EntryEditedInTheWindowAndWrittenIsOnTheDeviceWhenOpenedAgain()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim abbrView As Form = ShowFunction(view, CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Dim list As ListView = Find(Of ListView)(abbrView, "lstAbbr")
+        ' The page opens with its first row selected.
+        list.Items(0).Selected = False
+        list.Items(1).Selected = True
+        Assert.Equal({"FSingleEdit"}, Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(),
+                                                Sub(dialog) Find(Of TextBox)(dialog, "txtName").Text = "Service desk"))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"Sales", "Service desk", "Accounts"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
+    End Sub
+
+    <Fact>
+    Public Sub LocalFileSavedAndOpenedAgainGivesTheSameData()
+        Dim plugin As CGsMiOpPh10Plugin = NewPlugin()
+        Dim view As FDeviceView = Open(plugin)
+        Dim exported As String = Path.Combine(m_Folder, "exported.dat")
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, exported, CryptoKey))
+
+        Assert.True(plugin.SaveLocalFile(exported, CryptoKey, Path.Combine(m_Folder, "saved.dat"), CryptoKey))
+        Dim opened As FDeviceView = Open(NewPlugin("saved.dat"))
+        Assert.Equal({"Sales", "Support", "Accounts"}, Registered(opened.TargetDevice.DeviceData.Address.AbbrCollection))
+        Assert.Equal(TrackNames(view), TrackNames(opened))
+    End Sub
+
+    <Fact>
+    Public Sub SuperRestoreWritesTheSavedFileBackToTheDevice()
+        ' The file a wizard saves before it changes the device's auth settings, here with the
+        ' tracks renamed; the management info asks for it to be written back. The device counts
+        ' by account tracks only (no user authentication), as the auth restore test of 172 has it.
+        m_Device.Stop()
+        Dim data As New Xml.XmlDocument
+        data.Load(Path.Combine(m_Folder, "device.xml"))
+        data.SelectSingleNode("//AuthSetting/AuthMode/AuthType").InnerText = "None"
+        data.Save(Path.Combine(m_Folder, "device.xml"))
+        m_Device = New OpenApiDevice.DeviceServer(Path.Combine(m_Folder, "device.xml"))
+        m_Device.Start(0)
+        Dim plugin As CGsMiOpPh10Plugin = NewPlugin()
+        Dim saved As DRADEVIO.bt.psa.v4.DataObjectV345.CDevice = Open(plugin).TargetDevice.Copy
+        saved.DeviceDataB02.Authentication.TrackCollection.Item(0).TrackSetting.TrackName = "Office saved"
+        saved.DeviceDataB02.Authentication.TrackCollection.Item(1).TrackSetting.TrackName = "Lab saved"
+        Dim backup As CCommonBackupContainer = CBackupDataFactory.CreateSystemBackupContainer(MainControl.CConvertUtil.ConvertDeviceManagementInfo(plugin.TargetDeviceManagementInfo), saved, CBackupConst.EFunctionType.AuthRestoreWizard)
+        Assert.True(CBackupDataFactory.SaveWithCryptoTo(backup, Path.Combine(m_Folder, "superrestore.bin"), CryptoKey))
+
+        Dim restoring As CGsMiOpPh10Plugin = NewPlugin()
+        restoring.TargetDeviceManagementInfo.SuperRestoreInfo.Enable = True
+        restoring.TargetDeviceManagementInfo.SuperRestoreInfo.FileName = "superrestore.bin"
+        ' The restore writes the auth settings of a device whose auth settings the program loads.
+        restoring.TargetDeviceManagementInfo.LoadConfigList.ItemByFunction(PluginDefine.CEnumDefine.EFunction.Authentication).DoLoad = True
+        restoring.TargetDeviceManagementInfo.AdminInfo.Password = Password
+        Dim view As Form = Nothing
+        ' The wizard: its start page, the choice (restore), the progress page, which goes on by
+        ' itself when the restore has ended, and the result page.
+        Dim asked As List(Of String) = Answering(Sub() view = restoring.GetDeviceInfoForm(), Sub(dialog) TypePassword(dialog, Password))
+        Assert.Contains("FSuperRestoreWizard", asked)
+        Assert.IsType(Of FDeviceView)(view)
+        m_Views.Add(view)
+        Assert.False(restoring.TargetDeviceManagementInfo.SuperRestoreInfo.Enable)
+
+        Assert.Equal({"Office saved", "Lab saved"}, TrackNames(Open(NewPlugin())))
+    End Sub
+
+End Class
