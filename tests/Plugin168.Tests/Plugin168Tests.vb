@@ -117,12 +117,6 @@ Public Class Plugin168Tests
     Public Sub AnEntryRenamedAndWrittenIsOnTheDeviceWhenOpenedAgain()
         Dim device As OpenApiDevice.DeviceServer = StartDevice()
         Dim plugin As CGsLpPh30Plugin = NewPlugin(device)
-        ' Only the address book and the users and tracks: with every function loaded, the write of the
-        ' users (under 懐認証) sends the public user's UserType as "1" (the façade's cUserAuthSetting.UserType
-        ' is a string, 133 assigns the enum), and the device no longer finds its public user.
-        For Each config As CLoadConfig In plugin.TargetDeviceManagementInfo.LoadConfigList
-            config.DoLoad = (config.FunctionKind = PluginDefine.CEnumDefine.EFunction.Address OrElse config.FunctionKind = PluginDefine.CEnumDefine.EFunction.Authentication)
-        Next
         Dim view As FDeviceView = Open(plugin)
         Dim list As ListView = Find(Of ListView)(view, "lstAbbr")
         ' The user renames the second entry in the list, then writes.

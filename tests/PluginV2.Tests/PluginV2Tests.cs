@@ -141,13 +141,6 @@ namespace PluginV2.Tests
         {
             OpenApiDevice.DeviceServer device = StartDevice();
             AbstractDevicePlugin plugin = NewPlugin(device);
-            // Only the address book and the users and tracks: with every function loaded, the write of the
-            // users (under 懐認証) sends the public user's UserType as "1" (the façade's cUserAuthSetting.UserType
-            // is a string, 098 assigns the enum), and the device no longer finds its public user.
-            foreach (CLoadConfig config in plugin.TargetDeviceManagementInfo.LoadConfigList)
-            {
-                config.DoLoad = config.FunctionKind == CEnumDefine.EFunction.Address || config.FunctionKind == CEnumDefine.EFunction.Authentication;
-            }
             Form view = Open(plugin);
             ListView list = Find<ListView>(view, "lstAbbr");
             // The user renames the second entry in the list, then writes.

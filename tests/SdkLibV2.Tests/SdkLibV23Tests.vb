@@ -90,6 +90,8 @@ Public Class SdkLibV23Tests
     Public Sub WriteLeavesTheChangedEntryOnTheDevice()
         Dim dmi As CDeviceManagementInfo = MakeDeviceInfo("12345678")
         Dim device As DRADEVIO.bt.psa.v2.DataObjectV23.CDevice = Load(dmi).Device
+        ' The data as loaded, which the write compares with the device's (as the plug-ins' load controls keep it).
+        device.DeviceDataB01 = device.DeviceDataB02.Copy
         Dim abbr As CAbbr = device.DeviceData.Address.AbbrCollection.Item(1)
         abbr.Name = "Service desk"
         abbr.EditFlag = CEnumDefine.EEditFlag.Modified

@@ -75,7 +75,7 @@ Namespace ComSequence
                     m_ResultDevice.DeviceDataB02.DeviceAdminSetting = m_targetDevice.DeviceDataB02.DeviceAdminSetting.Copy()
                     ' Authentication and address data are copied into the result only for
                     ' functions marked to load; admin settings and boxes always are.
-                    If isDoLoad(m_DeviceManagementInfo, EFunction.懐認証) Then
+                    If isDoLoad(m_DeviceManagementInfo, EFunction.Authentication) Then
                         m_ResultDevice.DeviceDataB02.Authentication = m_targetDevice.DeviceDataB02.Authentication.Copy()
                     End If
 
@@ -192,7 +192,7 @@ Namespace ComSequence
                 '---------------------------------------------------------------------
                 ' 認証/部門管理情報のチェック
                 '---------------------------------------------------------------------
-                If m_DeviceManagementInfo.IsLoadFunction(EFunction.懐認証) Then
+                If m_DeviceManagementInfo.IsLoadFunction(EFunction.Authentication) Then
                     If Not WriteAuthData() Then Return False
                     If Not GetAuthData() Then Return False
                 End If

@@ -252,11 +252,12 @@ Namespace Converter
                 dest.AuthNo = 1
             End If
             ' The public user is always sent with no tracking, TrackID 1, an empty track name and
-            ' the PUBLIC_USER type.
+            ' the PUBLIC_USER type, as the text the device and the data object hold for it (the
+            ' SDK struct's UserType is a string: the enum itself would go over as its number).
             dest.TargetTrackType = OpenApiSDKv3.Outer.Struct.eTargetTrackType.TRACKID_NONE
             dest.TrackID = 1
             dest.TrackName = ""
-            dest.UserType = OpenApiSDKv3.Outer.Struct.eAuthSettingUserType.PUBLIC_USER
+            dest.UserType = "Public"
 
             ' A limit of 0 is raised to 1 and any other value is kept.
             If dest.BwPrint.Limit = 0 Then
