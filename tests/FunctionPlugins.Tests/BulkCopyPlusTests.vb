@@ -17,6 +17,8 @@ Public Class BulkCopyPlusTests
     Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "FunctionPluginsTests" & Guid.NewGuid().ToString("N"))
     Private ReadOnly m_Source As OpenApiDevice.DeviceServer
     Private ReadOnly m_Destination As OpenApiDevice.DeviceServer
+    ''' <summary>The sysObjectID each further destination is registered with.</summary>
+    Private ReadOnly m_V2Destinations As New Dictionary(Of OpenApiDevice.DeviceServer, String)
 
     Public Sub New()
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", m_Folder)
@@ -36,18 +38,22 @@ Public Class BulkCopyPlusTests
     Public Sub Dispose() Implements IDisposable.Dispose
         m_Source.Stop()
         m_Destination.Stop()
+        For Each device As OpenApiDevice.DeviceServer In m_V2Destinations.Keys
+            device.Stop()
+        Next
         Directory.Delete(m_Folder, True)
     End Sub
 
     ''' <summary>
     ''' The device list as the host hands it over: the source first, then the destination (opened
-    ''' before, its last access stamped). The source's last access is sourceLastAccess, the zero
-    ''' date for a device never opened.
+    ''' before, its last access stamped), or the v2 destinations where there are any. The source's
+    ''' last access is sourceLastAccess, the zero date for a device never opened.
     ''' </summary>
     Private Function DeviceList(ByVal sourceLastAccess As Date) As CDeviceManagementInfoCollection
         Dim list As New CDeviceManagementInfoCollection
-        For Each device As OpenApiDevice.DeviceServer In {m_Source, m_Destination}
+        For Each device As OpenApiDevice.DeviceServer In {m_Source}.Concat(If(m_V2Destinations.Count = 0, {m_Destination}, m_V2Destinations.Keys))
             Dim info As New CDeviceManagementInfo With {.HostAddress = "127.0.0.1:" & device.Port, .RegisterName = "stand-in " & list.Count}
+            If m_V2Destinations.ContainsKey(device) Then info.SysObjectId = m_V2Destinations(device)
             info.AdminInfo.Password = ADMIN_PASSWORD
             info.AdminInfo.SavePassword = True
             For Each func As CEnumDefine.EFunction In [Enum].GetValues(GetType(CEnumDefine.EFunction)).Cast(Of CEnumDefine.EFunction).Distinct()
@@ -99,6 +105,36 @@ Public Class BulkCopyPlusTests
     ''' The host has every function read from the device: the source page lets a source pass that
     ''' the host has opened before as well as one it has never opened (no last access).
     ''' </summary>
+    ''' <summary>
+    ''' Destinations of the v2 device plug-ins: a 2.0 device registered as a C450 (048) and a 2.3 device
+    ''' as a bizhub 750/600 (168), each on device-v23.xml with an empty address book.
+    ''' </summary>
+    <Fact>
+    Public Sub TheSourcesAddressBookIsWrittenToV2Destinations()
+        For Each destination As String() In {({"0", "1.3.6.1.4.1.18334.1.1.1.2.1.1.2.1"}), ({"3", "1.3.6.1.4.1.18334.1.1.1.2.1.3.1.2"})}
+            Dim data As New Xml.XmlDocument
+            data.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device-v23.xml"))
+            data.SelectSingleNode("//Items/Abbr").InnerXml = ""
+            For Each minor As Xml.XmlNode In data.SelectNodes("//SupportVersion//Minor | //Version/Minor")
+                minor.InnerText = destination(0)
+            Next
+            Dim file As String = Path.Combine(m_Folder, "destination-v2" & destination(0) & ".xml")
+            data.Save(file)
+            Dim device As New OpenApiDevice.DeviceServer(file)
+            device.Start(0)
+            m_V2Destinations.Add(device, destination(1))
+        Next
+        Using driver As New WizardDriver
+            Dim reports As List(Of String) = RunWizard(driver, Date.Today)
+            Assert.Equal({"SelectSourceDevicePanel", "ConnectSourceDevicePanel", "SelectDestinationDevicePanel", "ConnectDestinationDevicePanel", "WriteStartPanel", "CompleteWizardPanel"}, driver.Pages)
+            ' source loaded; each destination checked and written, the two at once
+            Assert.Equal({"stand-in 0:0", "stand-in 1:0", "stand-in 1:0", "stand-in 2:0", "stand-in 2:0"}, reports.OrderBy(Function(report) report))
+        End Using
+        For Each device As OpenApiDevice.DeviceServer In m_V2Destinations.Keys
+            Assert.Equal({"Sales sales@example.com", "Support support@example.com", "Accounts accounts@example.com"}, AbbrNames(device))
+        Next
+    End Sub
+
     <Fact>
     Public Sub ASourceOpenedBeforeOrNeverPassesTheSourcePage()
         For Each lastAccess As Date In {Date.Today, New Date}

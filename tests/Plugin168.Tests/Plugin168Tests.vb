@@ -138,4 +138,22 @@ Public Class Plugin168Tests
         Assert.True(result)
     End Sub
 
+    <Fact>
+    Public Sub TheClockSetIsTheDevicesClock()
+        Dim device As OpenApiDevice.DeviceServer = StartDevice()
+        Dim plugin As CGsLpPh30Plugin = NewPlugin(device)
+        Dim result As Boolean
+        ' As a caller of the plug-in's clock sets it (the program itself has none); the façade sends
+        ' the date and time, not the time zone.
+        Answering(Sub() result = plugin.ChangeDeviceDateTime(Password, Nothing, False, New Date(2026, 3, 4, 5, 6, 7), "E9_00"))
+        Assert.True(result)
+
+        ' The device's clock as it answers another client.
+        Dim req As New DRADEVIO.OpenAPISDK.BaseLayer.AppRequest.AppRequest("127.0.0.1:" & device.Port, 0, False, "", "", New DRADEVIO.OpenAPISDK.BaseLayer.DataModels.ExVersion With {.Major = 2, .Minor = 3})
+        Dim login As String = req.Request("AppReqLogin", 0, 0, "<AppReqLogin><OperatorInfo><UserType>Admin</UserType><Password>" & Password & "</Password></OperatorInfo></AppReqLogin>")
+        Dim authKey As String = Text.RegularExpressions.Regex.Match(login, "<AuthKey>(\w+)</AuthKey>").Groups(1).Value
+        Dim reply As String = req.Request("AppReqGetDevicePermanentSetting", 0, 0, "<AppReqGetDevicePermanentSetting><OperatorInfo><AuthKey>" & authKey & "</AuthKey></OperatorInfo><RequestItem>DateTime</RequestItem></AppReqGetDevicePermanentSetting>")
+        Assert.Matches("<Time><Year>2026</Year><Month>3</Month><Day>4</Day><Hour>5</Hour><Minute>6</Minute>", reply)
+    End Sub
+
 End Class
