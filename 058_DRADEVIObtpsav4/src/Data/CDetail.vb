@@ -1,4 +1,9 @@
+' Shared with SdkLibV67, which compiles this file with SDKLIBV67 defined.
+#If SDKLIBV67 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV67.ComSequence
+#Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV66.ComSequence
+#End If
 
 
 Namespace Data

@@ -1,4 +1,9 @@
+' Shared with SdkLibV67, which compiles this file with SDKLIBV67 defined.
+#If SDKLIBV67 Then
+Namespace SdkLibV67.ComSequence
+#Else
 Namespace SdkLibV66.ComSequence
+#End If
     ''' <summary>
     ''' SdkLib用コンスト群
     ''' </summary>

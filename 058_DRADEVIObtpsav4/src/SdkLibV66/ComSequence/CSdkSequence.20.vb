@@ -1,11 +1,24 @@
+' Shared with SdkLibV67, which compiles this file with SDKLIBV67 defined.
 Imports DRADEVIO.bt.psa.v4.Data
+#If SDKLIBV67 Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV67
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV66
+#End If
+#If SDKLIBV67 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV67.Logger
+#Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV66.Logger
+#End If
 Imports DRADEVIO.bt.psa.v4.Utility
 Imports DRADEVIO.OpenAPISDK.BaseLayer.AppRequest
 Imports System.Collections.Specialized
 
+#If SDKLIBV67 Then
+Namespace SdkLibV67.ComSequence
+#Else
 Namespace SdkLibV66.ComSequence
+#End If
     Partial Public MustInherit Class CSdkSequence
 
 #Region "GetDeviceStatusSeq"

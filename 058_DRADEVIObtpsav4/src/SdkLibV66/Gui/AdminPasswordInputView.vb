@@ -1,7 +1,12 @@
+' Shared with SdkLibV67, which compiles this file with SDKLIBV67 defined.
 Imports System.Windows.Forms
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 
+#If SDKLIBV67 Then
+Namespace SdkLibV67.Gui
+#Else
 Namespace SdkLibV66.Gui
+#End If
 
     ''' <summary>
     ''' 管理者パスワード再入力画面: OK で入力したパスワードを DeviceManagementInfo の写しに設定する。

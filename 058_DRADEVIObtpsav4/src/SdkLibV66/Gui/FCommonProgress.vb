@@ -1,9 +1,22 @@
+' Shared with SdkLibV67, which compiles this file with SDKLIBV67 defined.
 Imports System.Threading
 Imports System.Windows.Forms
+#If SDKLIBV67 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV67.ComSequence
+#Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV66.ComSequence
+#End If
+#If SDKLIBV67 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV67.Logger
+#Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV66.Logger
+#End If
 
+#If SDKLIBV67 Then
+Namespace SdkLibV67.Gui
+#Else
 Namespace SdkLibV66.Gui
+#End If
 
     ''' <summary>
     ''' 通信中のモーダル進捗画面: 表示されると ComExecutable.Execute を別スレッドで実行し、

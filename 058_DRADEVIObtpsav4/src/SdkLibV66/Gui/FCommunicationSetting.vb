@@ -1,7 +1,12 @@
+' Shared with SdkLibV67, which compiles this file with SDKLIBV67 defined.
 Imports System.Windows.Forms
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 
+#If SDKLIBV67 Then
+Namespace SdkLibV67.Gui
+#Else
 Namespace SdkLibV66.Gui
+#End If
 
     ''' <summary>
     ''' 通信設定画面: 機器の OpenAPI ユーザー名とパスワードを入力し、DeviceManagementInfoData の写しに設定する。

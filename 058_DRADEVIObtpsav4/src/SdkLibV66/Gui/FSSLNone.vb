@@ -1,6 +1,11 @@
+' Shared with SdkLibV67, which compiles this file with SDKLIBV67 defined.
 Imports System.Windows.Forms
 
+#If SDKLIBV67 Then
+Namespace SdkLibV67.Gui
+#Else
 Namespace SdkLibV66.Gui
+#End If
 
     ''' <summary>
     ''' SSL なし通信の確認画面: 機器を示し、OK で SSL なしのまま続ける。

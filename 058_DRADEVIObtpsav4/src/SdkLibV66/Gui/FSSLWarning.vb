@@ -1,6 +1,11 @@
+' Shared with SdkLibV67, which compiles this file with SDKLIBV67 defined.
 Imports System.Windows.Forms
 
+#If SDKLIBV67 Then
+Namespace SdkLibV67.Gui
+#Else
 Namespace SdkLibV66.Gui
+#End If
 
     ''' <summary>
     ''' SSL 証明書確認画面: 機器の証明書(発行者、サブジェクト、有効期間)を示し、Yes/No で答える。

@@ -1,7 +1,12 @@
+' Shared with SdkLibV67, which compiles this file with SDKLIBV67 defined.
 Imports System.IO
 Imports System.Text
 
+#If SDKLIBV67 Then
+Namespace SdkLibV67.Logger
+#Else
 Namespace SdkLibV66.Logger
+#End If
 
     ''' <summary>
     ''' ログフォルダのファイルへ追記するロガー。Close 後の出力は同じファイルを開き直して追記する。

@@ -1,9 +1,14 @@
+' Shared with SdkLibV67, which compiles this file with SDKLIBV67 defined.
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports System.Resources
 Imports System.Text.RegularExpressions
 
+#If SDKLIBV67 Then
+Namespace SdkLibV67.Logger
+#Else
 Namespace SdkLibV66.Logger
+#End If
 ''' <summary>
 ''' Fills texts and tooltips of forms, user controls and ListViews from the project resources. Keys
 ''' are built from type full names and control names, and dots become underscores before lookup.
@@ -11,7 +16,11 @@ Namespace SdkLibV66.Logger
 Public Class CResourceUtility
 
 #Region "定数"
+#If SDKLIBV67 Then
+    Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.SdkLibV67.Message."        '特定のキーからリソース値を得る場合の初期化
+#Else
     Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.SdkLibV66.Message."        '特定のキーからリソース値を得る場合の初期化
+#End If
     Private Const NOT_TARGET_SUFFIX As String = "_No"
     Private Shared guiclassNames As ArrayList
     Private Shared myDefault As Boolean
@@ -272,7 +281,11 @@ Public Class CResourceUtility
 
         ' Nothing or an empty namespace falls back to a fixed message namespace.
         If baseNameSpace Is Nothing OrElse baseNameSpace.Equals(String.Empty) = True Then
+#If SDKLIBV67 Then
+            resourceId = "DRADEVIO.bt.psa.v4.SdkLibV67.Message.Message." & _MessageId
+#Else
             resourceId = "DRADEVIO.bt.psa.v4.SdkLibV66.Message.Message." & _MessageId
+#End If
         Else
             resourceId = baseNameSpace & ".Message." & _MessageId
         End If

@@ -1,4 +1,9 @@
+' Shared with SdkLibV67, which compiles this file with SDKLIBV67 defined.
+#If SDKLIBV67 Then
+Namespace SdkLibV67.Logger
+#Else
 Namespace SdkLibV66.Logger
+#End If
 
     ''' <summary>
     ''' 通信ログの出力先

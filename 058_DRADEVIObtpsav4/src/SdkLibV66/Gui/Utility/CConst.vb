@@ -1,4 +1,9 @@
+' Shared with SdkLibV67, which compiles this file with SDKLIBV67 defined.
+#If SDKLIBV67 Then
+Namespace SdkLibV67.Gui.Utility
+#Else
 Namespace SdkLibV66.Gui.Utility
+#End If
 
     ''' <summary>
     ''' Constants that the bulk-copy task reads.

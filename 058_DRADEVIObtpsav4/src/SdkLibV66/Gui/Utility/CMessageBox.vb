@@ -1,7 +1,16 @@
+' Shared with SdkLibV67, which compiles this file with SDKLIBV67 defined.
 Imports System.Windows.Forms
+#If SDKLIBV67 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV67.Logger
+#Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV66.Logger
+#End If
 
+#If SDKLIBV67 Then
+Namespace SdkLibV67.Gui.Utility
+#Else
 Namespace SdkLibV66.Gui.Utility
+#End If
 
     ''' <summary>
     ''' メッセージID(リソース DRADEVIO.bt.psa.v4.SdkLibV66.Message.&lt;ID&gt;)のメッセージボックス。
