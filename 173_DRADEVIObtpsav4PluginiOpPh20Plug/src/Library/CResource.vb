@@ -1,4 +1,4 @@
-' Plug-ins 171 and 169 compile this file too, with ICARUSPH10PLUGIN or GSMIOPPH10PLUGIN defined.
+' Plug-ins 171, 169 and 174 compile this file too, with ICARUSPH10PLUGIN, GSMIOPPH10PLUGIN or IT5PH33PLUGIN defined.
 Imports System.IO
 
 Namespace Library
@@ -18,6 +18,8 @@ Namespace Library
         Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin."
 #ElseIf GSMIOPPH10PLUGIN Then
         Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin."
+#ElseIf IT5PH33PLUGIN Then
+        Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin."
 #Else
         Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin."
 #End If

@@ -2,7 +2,6 @@ Namespace My.Resources
 
     Friend Module Resources
 
-        Private resourceCulture As Global.System.Globalization.CultureInfo
 
         '''<summary>
         '''  B5 に一致するローカライズされた文字列を検索します。

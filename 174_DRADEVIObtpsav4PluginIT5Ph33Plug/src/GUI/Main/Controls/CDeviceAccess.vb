@@ -93,7 +93,7 @@ Namespace GUI.Main.Controls
         ''' <param name="objCommonSetting"></param>
         ''' <param name="blnZenkaku"></param>
         ''' <remarks></remarks>
-        Private Sub setCommonSetting(ByVal objCommonSetting As Data.Info.Parameter.CCommonSetting, _
+        Private Sub setCommonSetting(ByVal objCommonSetting As v2.Library.DeviceImportLib.Data.Info.Parameter.CCommonSetting, _
                              ByVal blnZenkaku As Boolean)
             ' Both load methods apply these same form, title, help and region values before
             ' running an import.
