@@ -161,6 +161,21 @@ Namespace MainControl
             Return Me.m_Device
         End Function
 
+        ''' <summary>
+        ''' Loads the device, or its local file when the device is managed as one (the local load
+        ''' reports its progress as done); True when the data was read.
+        ''' </summary>
+        Private Function executeLoad() As Boolean
+            If m_DeviceManagementInfo.IsLocalFileManagement Then
+                loadLocalMfpInfoV4()
+                AddHandler OnNextLocal, AddressOf m_Parent.OnNextProgress
+                RaiseEvent OnNextLocal(100)
+            Else
+                loadMfpInfo()
+            End If
+            Return m_LoadResult
+        End Function
+
         Private Sub loadMfpInfo()
             Dim loadCtrl As SdkLibV67.PublicInterface.CLoadController = Nothing
             Try

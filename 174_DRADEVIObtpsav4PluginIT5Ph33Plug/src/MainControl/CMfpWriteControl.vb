@@ -65,6 +65,21 @@ Namespace MainControl
             Return Nothing
         End Function
 
+        ''' <summary>
+        ''' Writes to the device, or to its local file when the device is managed as one (the local
+        ''' write reports its progress as done); True when the write succeeded.
+        ''' </summary>
+        Private Function executeWrite() As Boolean
+            If m_DeviceManagementInfo.IsLocalFileManagement Then
+                writeMfpToFile()
+                AddHandler OnNextLocal, AddressOf m_Parent.OnNextProgress
+                RaiseEvent OnNextLocal(100)
+            Else
+                writeMfpInfo()
+            End If
+            Return m_LoadResult
+        End Function
+
         Private Sub writeMfpToFile()
             m_LoadResult = CLocalFileConctol.WriteToLocalFile(m_Device, m_DeviceManagementInfo, m_DataFolderPath, m_CryptoKey, m_CreateUserBoxAuto, m_BoxNameToUserName)
             ' The reload runs whatever m_LoadResult is, so m_Device always reflects the file's

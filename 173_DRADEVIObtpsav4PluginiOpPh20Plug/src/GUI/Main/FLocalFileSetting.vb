@@ -1,3 +1,4 @@
+' Plug-in 174 compiles this file too, with IT5PH33PLUGIN defined (its further card types).
 Namespace GUI.Main
     ''' <summary>
     ''' Asked when a new local file is made: the device's authentication method and its fax
@@ -21,6 +22,172 @@ Namespace GUI.Main
             ' The two vein readers plug-in 037 tells apart (AU-101, AU-102).
             BiometricAuth101
             BiometricAuth102
+#If IT5PH33PLUGIN Then
+            ' The card types plug-in 174 names besides: HID iClass, FeliCa Private, Android, several
+            ' types, and the extra card types 100 to 255 that a loadable driver adds.
+            CardTypeHIDiClass
+            CardTypeFelicaPrivate
+            CardTypeAndroid
+            CardTypeMultiple
+            CardTypeExtraCardType_100
+            CardTypeExtraCardType_101
+            CardTypeExtraCardType_102
+            CardTypeExtraCardType_103
+            CardTypeExtraCardType_104
+            CardTypeExtraCardType_105
+            CardTypeExtraCardType_106
+            CardTypeExtraCardType_107
+            CardTypeExtraCardType_108
+            CardTypeExtraCardType_109
+            CardTypeExtraCardType_110
+            CardTypeExtraCardType_111
+            CardTypeExtraCardType_112
+            CardTypeExtraCardType_113
+            CardTypeExtraCardType_114
+            CardTypeExtraCardType_115
+            CardTypeExtraCardType_116
+            CardTypeExtraCardType_116_Indala
+            CardTypeExtraCardType_117
+            CardTypeExtraCardType_117_Text
+            CardTypeExtraCardType_118
+            CardTypeExtraCardType_119
+            CardTypeExtraCardType_120
+            CardTypeExtraCardType_121
+            CardTypeExtraCardType_122
+            CardTypeExtraCardType_123
+            CardTypeExtraCardType_124
+            CardTypeExtraCardType_125
+            CardTypeExtraCardType_126
+            CardTypeExtraCardType_127
+            CardTypeExtraCardType_128
+            CardTypeExtraCardType_129
+            CardTypeExtraCardType_130
+            CardTypeExtraCardType_131
+            CardTypeExtraCardType_132
+            CardTypeExtraCardType_133
+            CardTypeExtraCardType_134
+            CardTypeExtraCardType_135
+            CardTypeExtraCardType_136
+            CardTypeExtraCardType_137
+            CardTypeExtraCardType_138
+            CardTypeExtraCardType_139
+            CardTypeExtraCardType_140
+            CardTypeExtraCardType_141
+            CardTypeExtraCardType_142
+            CardTypeExtraCardType_143
+            CardTypeExtraCardType_144
+            CardTypeExtraCardType_145
+            CardTypeExtraCardType_146
+            CardTypeExtraCardType_147
+            CardTypeExtraCardType_148
+            CardTypeExtraCardType_149
+            CardTypeExtraCardType_150
+            CardTypeExtraCardType_151
+            CardTypeExtraCardType_152
+            CardTypeExtraCardType_153
+            CardTypeExtraCardType_154
+            CardTypeExtraCardType_155
+            CardTypeExtraCardType_156
+            CardTypeExtraCardType_157
+            CardTypeExtraCardType_158
+            CardTypeExtraCardType_159
+            CardTypeExtraCardType_160
+            CardTypeExtraCardType_161
+            CardTypeExtraCardType_162
+            CardTypeExtraCardType_163
+            CardTypeExtraCardType_164
+            CardTypeExtraCardType_165
+            CardTypeExtraCardType_166
+            CardTypeExtraCardType_167
+            CardTypeExtraCardType_168
+            CardTypeExtraCardType_169
+            CardTypeExtraCardType_170
+            CardTypeExtraCardType_171
+            CardTypeExtraCardType_172
+            CardTypeExtraCardType_173
+            CardTypeExtraCardType_174
+            CardTypeExtraCardType_175
+            CardTypeExtraCardType_176
+            CardTypeExtraCardType_177
+            CardTypeExtraCardType_178
+            CardTypeExtraCardType_179
+            CardTypeExtraCardType_180
+            CardTypeExtraCardType_181
+            CardTypeExtraCardType_182
+            CardTypeExtraCardType_183
+            CardTypeExtraCardType_184
+            CardTypeExtraCardType_185
+            CardTypeExtraCardType_186
+            CardTypeExtraCardType_187
+            CardTypeExtraCardType_188
+            CardTypeExtraCardType_189
+            CardTypeExtraCardType_190
+            CardTypeExtraCardType_191
+            CardTypeExtraCardType_192
+            CardTypeExtraCardType_193
+            CardTypeExtraCardType_194
+            CardTypeExtraCardType_195
+            CardTypeExtraCardType_196
+            CardTypeExtraCardType_197
+            CardTypeExtraCardType_198
+            CardTypeExtraCardType_199
+            CardTypeExtraCardType_200
+            CardTypeExtraCardType_201
+            CardTypeExtraCardType_202
+            CardTypeExtraCardType_203
+            CardTypeExtraCardType_204
+            CardTypeExtraCardType_205
+            CardTypeExtraCardType_206
+            CardTypeExtraCardType_207
+            CardTypeExtraCardType_208
+            CardTypeExtraCardType_209
+            CardTypeExtraCardType_210
+            CardTypeExtraCardType_211
+            CardTypeExtraCardType_212
+            CardTypeExtraCardType_213
+            CardTypeExtraCardType_214
+            CardTypeExtraCardType_215
+            CardTypeExtraCardType_216
+            CardTypeExtraCardType_217
+            CardTypeExtraCardType_218
+            CardTypeExtraCardType_219
+            CardTypeExtraCardType_220
+            CardTypeExtraCardType_221
+            CardTypeExtraCardType_222
+            CardTypeExtraCardType_223
+            CardTypeExtraCardType_224
+            CardTypeExtraCardType_225
+            CardTypeExtraCardType_226
+            CardTypeExtraCardType_227
+            CardTypeExtraCardType_228
+            CardTypeExtraCardType_229
+            CardTypeExtraCardType_230
+            CardTypeExtraCardType_231
+            CardTypeExtraCardType_232
+            CardTypeExtraCardType_233
+            CardTypeExtraCardType_234
+            CardTypeExtraCardType_235
+            CardTypeExtraCardType_236
+            CardTypeExtraCardType_237
+            CardTypeExtraCardType_238
+            CardTypeExtraCardType_239
+            CardTypeExtraCardType_240
+            CardTypeExtraCardType_241
+            CardTypeExtraCardType_242
+            CardTypeExtraCardType_243
+            CardTypeExtraCardType_244
+            CardTypeExtraCardType_245
+            CardTypeExtraCardType_246
+            CardTypeExtraCardType_247
+            CardTypeExtraCardType_248
+            CardTypeExtraCardType_249
+            CardTypeExtraCardType_250
+            CardTypeExtraCardType_251
+            CardTypeExtraCardType_252
+            CardTypeExtraCardType_253
+            CardTypeExtraCardType_254
+            CardTypeExtraCardType_255
+#End If
         End Enum
 
         Public Enum SecurityLevelType
@@ -161,6 +328,23 @@ Namespace GUI.Main
             End Get
         End Property
     End Class
+
+#If IT5PH33PLUGIN Then
+    ''' <summary>The ID length of HID iClass cards (plug-in 174).</summary>
+    Public Class FLocalFileSettingHidIClass
+        Inherits FLocalFileSettingCard
+
+        Public Sub New(ByVal strHelpFolderPath As String)
+            InitFields("FLocalFileSettingHidIClass", New String() {"IdLength"}, New String() {""})
+        End Sub
+
+        Public ReadOnly Property IdLength() As String
+            Get
+                Return FieldText(0)
+            End Get
+        End Property
+    End Class
+#End If
 
     ''' <summary>The ID stamp and PID length of LEGIC cards read by PID.</summary>
     Public Class FLocalFileSettingLegicPID

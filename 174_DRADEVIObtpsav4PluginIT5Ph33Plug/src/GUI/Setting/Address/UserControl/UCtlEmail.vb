@@ -96,7 +96,7 @@ Public Class UCtlEmail
                            ByVal msgTitle As String,
                            ByVal IsInstalledHdd As Boolean)
         txtAddress.InitControl(objDefine.ToInfo, _
-                               GUI.UserComponent.PsaInputText.ControlType.Type1, _
+                               GUI.UserComponent.PsaInputText.ControlType.Text, _
                                lblAddress_Acs, _
                                objLabelNecessary, _
                                objToolTip)
@@ -114,6 +114,61 @@ Public Class UCtlEmail
         ' GUIToObject.
         mySmimeSetting.CertData = Nothing
         Call dispSMimeStatus()
+    End Sub
+
+    ''' <summary>
+    ''' Loads the destination's S/MIME certificate from a file: its data goes into the entry's S/MIME
+    ''' setting, the mail address in its name becomes the destination's address, and the status shows it.
+    ''' A file that is no certificate, or one expired at the device's date, is refused with Error_SMime_File.
+    ''' </summary>
+    Private Sub btnSMimeLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Using dlgOpen As New OpenFileDialog
+            dlgOpen.Filter = "Certificate (*.cer;*.crt;*.der)|*.cer;*.crt;*.der|All (*.*)|*.*"
+            If dlgOpen.ShowDialog(Me) <> DialogResult.OK Then
+                Return
+            End If
+
+            Dim x509 As System.Security.Cryptography.X509Certificates.X509Certificate
+            Try
+                x509 = New System.Security.Cryptography.X509Certificates.X509Certificate(IO.File.ReadAllBytes(dlgOpen.FileName))
+                If myDevDate IsNot Nothing AndAlso myDevDate <> "" AndAlso CDate(x509.GetExpirationDateString) < CDate(myDevDate) Then
+                    myMessageBox.ShowErrorMsg("Error_SMime_File", "")
+                    Return
+                End If
+            Catch ex As Exception
+                myMessageBox.ShowErrorMsg("Error_SMime_File", "")
+                Return
+            End Try
+
+            With mySmimeSetting
+                .CertData = x509.GetRawCertData()
+                .CertSize = .CertData.Length.ToString
+                .AddressNo = myAdrNo
+                .AddressType = If(myBlnPrg, "ProgramKey", "Abbr")
+            End With
+
+            Dim strAddress As String = GetMailAddressFromCertName(x509.Subject)
+            If strAddress <> "" AndAlso Me.txtAddress.Enabled Then
+                Me.txtAddress.Text = strAddress
+            End If
+        End Using
+
+        Call dispSMimeStatus()
+    End Sub
+
+    ''' <summary>
+    ''' Shows whether the destination holds an S/MIME certificate (Registered or Unregistered); only
+    ''' one that it holds can be deleted.
+    ''' </summary>
+    Private Sub dispSMimeStatus()
+        Dim blnExist As Boolean = mySmimeSetting.CertData IsNot Nothing AndAlso mySmimeSetting.CertData.Length > 0
+        If blnExist Then
+            Me.lblSMimeStates.Text = Library.CResource.GetResource("EditMode_Registered", "", "")
+        Else
+            Me.lblSMimeStates.Text = Library.CResource.GetResource("EditMode_Unregistered", "", "")
+        End If
+        Me.btnSMimeLoad_AcsD.Enabled = CanChangeSMIME
+        Me.btnSMimeDelete_AcsD.Enabled = CanChangeSMIME AndAlso blnExist
     End Sub
 
     Private Sub UCtlEmail_Disposed(sender As System.Object, e As System.EventArgs) Handles Me.Disposed
