@@ -44,11 +44,11 @@ Namespace GUI
                     Return CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
                 Case CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                     Return CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
-                Case CAuthSetting.EAuthModeSimple_MideVan.User_Biometric, CAuthSetting.EAuthModeSimple_MideVan.User, CAuthSetting.EAuthModeSimple_MideVan.User_IDCard, CAuthSetting.EAuthModeSimple_MideVan.User_ProgramKey
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuth, CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer, CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer, CAuthSetting.EAuthModeSimple_MideVan.Server
                     Return CResource.GetResource("AuthModeSimple_UserAuth", "", "")
-                Case CAuthSetting.EAuthModeSimple_MideVan.User_Track_Biometric, CAuthSetting.EAuthModeSimple_MideVan.User_Track, CAuthSetting.EAuthModeSimple_MideVan.User_Track_IDCard, CAuthSetting.EAuthModeSimple_MideVan.User_Track_Title
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer, CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer, CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                     Return CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-                Case CAuthSetting.EAuthModeSimple_MideVan.Bicometric____V_____
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                     Return ""
                 Case Else
                     Return ""
@@ -319,29 +319,29 @@ Namespace GUI
             Select Case objAuthSetting.SimpleAuthenticateMode_MideVan
                 Case CAuthSetting.EAuthModeSimple_MideVan.None
                     Return False
-                Case CAuthSetting.EAuthModeSimple_MideVan.User_Biometric
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuth
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.User_Track_Biometric
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                     Return True
                 Case CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
                     Return True
                 Case CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.Other
+                Case CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                     Return False
-                Case CAuthSetting.EAuthModeSimple_MideVan.User
+                Case CAuthSetting.EAuthModeSimple_MideVan.Server
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.User_Track
+                Case CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.User_IDCard
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.User_Track_IDCard
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.User_ProgramKey
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.User_Track_Title
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.Bicometric____V_____
+                Case CAuthSetting.EAuthModeSimple_MideVan.ErrorMode
                     Return False
                 Case Else
                     Return True

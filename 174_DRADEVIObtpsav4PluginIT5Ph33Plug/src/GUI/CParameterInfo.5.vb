@@ -19,24 +19,24 @@ Namespace GUI
         ''' <remarks></remarks>
         Public Function GetStatusMessage(ByVal objEditFlag As EEditFlag) As String
             ' Every branch returns a display string and never Nothing. Unknown flags and
-            ' EEditFlag.None both give an empty string, so callers can show the result directly.
+            ' EEditFlag.Registered both give an empty string, so callers can show the result directly.
             ' Index 3 of myEditModeString is never read here because None skips the table.
             Select Case objEditFlag
-                Case EEditFlag.Add
+                Case EEditFlag.Appended
                     Return myEditModeString(0)           '追加
-                Case EEditFlag.Modify
+                Case EEditFlag.Modified
                     Return myEditModeString(1)           '更新
-                Case EEditFlag.Delete
+                Case EEditFlag.Deleted
                     Return myEditModeString(2)           '削除
-                Case EEditFlag.None
+                Case EEditFlag.Registered
                     Return ""                            '変更なし
-                Case EEditFlag.NG
+                Case EEditFlag.OnError
                     Return myEditModeString(4)           '削除不可
-                Case EEditFlag.WithDrawalAdd
+                Case EEditFlag.OnErrorDuplicate
                     Return myEditModeString(5)           '一時領域に移動
-                Case EEditFlag.AvailableAdd
+                Case EEditFlag.NotEdited
                     Return myEditModeString(6)           '有効に移動
-                Case EEditFlag.AddAtNextStart
+                Case EEditFlag.Creation
                     Return myEditModeString(7)           '次回起動時に追加
                 Case Else
                     Return ""

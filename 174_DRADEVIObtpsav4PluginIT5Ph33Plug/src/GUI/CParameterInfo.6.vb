@@ -351,7 +351,7 @@ Namespace GUI
             If myDeviceManagementInfo.LoadConfigList.ItemByFunction(v2.Plugin.InterfaceDefine.CEnumDefine.EFunction.AdminSetting).DoLoad Then
                 Call UpdateAdminTree(enmAdminEditFlag, objDevice)
             Else
-                enmAdminEditFlag = Device.Common.CEnumDefine.EEditFlag.Normal
+                enmAdminEditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
             End If
             ' Menu state is refreshed after the tree updates and before the write button is
             ' decided.
@@ -389,7 +389,7 @@ Namespace GUI
             If myDeviceManagementInfo.LoadConfigList.ItemByFunction(v2.Plugin.InterfaceDefine.CEnumDefine.EFunction.AdminSetting).DoLoad Then
                 Call UpdateAdminTree(enmAdminEditFlag, objDevice)
             Else
-                enmAdminEditFlag = Device.Common.CEnumDefine.EEditFlag.Normal
+                enmAdminEditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
             End If
             Call myFDeviceView.SetMenuEnabled()
             myAdminSettingEdited = IsAdminSettingEdited(enmAdminEditFlag)
@@ -424,7 +424,7 @@ Namespace GUI
             'すべての機能に対して
             For i = 0 To UBound(FunctionValueArray)
                 '対象外以外で 
-                If enmFunctionEditFlag(i) <> Device.Common.CEnumDefine.EEditFlag.IGNORE Then
+                If enmFunctionEditFlag(i) <> Device.Common.CEnumDefine.EEditFlag.NotEdited Then
                     '表示されている場合は
                     If Me.FunctionNodeArray(i) Is Nothing = False Then
                         '親をたどって
@@ -442,20 +442,20 @@ Namespace GUI
                                 ' IGNORE matches no case and stays IGNORE.
                                 Select Case enmFunctionEditFlag(intParentIndex)
                                     Case Device.Common.CEnumDefine.EEditFlag.OnError
-                                    Case Device.Common.CEnumDefine.EEditFlag.Update
+                                    Case Device.Common.CEnumDefine.EEditFlag.Modified
                                         'エラーのみ親に反映
                                         If enmFunctionEditFlag(i) = Device.Common.CEnumDefine.EEditFlag.OnError Then
                                             enmFunctionEditFlag(intParentIndex) = Device.Common.CEnumDefine.EEditFlag.OnError
                                         Else
                                         End If
-                                    Case Device.Common.CEnumDefine.EEditFlag.Normal
+                                    Case Device.Common.CEnumDefine.EEditFlag.Registered
                                         '処理が完了した場合
                                         '更新が親の自分より上ならば
                                         Select Case enmFunctionEditFlag(i)
                                             Case Device.Common.CEnumDefine.EEditFlag.OnError
                                                 enmFunctionEditFlag(intParentIndex) = Device.Common.CEnumDefine.EEditFlag.OnError
-                                            Case Device.Common.CEnumDefine.EEditFlag.Update
-                                                enmFunctionEditFlag(intParentIndex) = Device.Common.CEnumDefine.EEditFlag.Update
+                                            Case Device.Common.CEnumDefine.EEditFlag.Modified
+                                                enmFunctionEditFlag(intParentIndex) = Device.Common.CEnumDefine.EEditFlag.Modified
                                         End Select
                                 End Select
                             Else
@@ -473,11 +473,11 @@ Namespace GUI
             ' Node text is set only after propagation, so parents show the combined state of their
             ' children.
             For i = 0 To UBound(FunctionValueArray)
-                If enmFunctionEditFlag(i) <> Device.Common.CEnumDefine.EEditFlag.IGNORE Then
+                If enmFunctionEditFlag(i) <> Device.Common.CEnumDefine.EEditFlag.NotEdited Then
                     Select Case enmFunctionEditFlag(i)
-                        Case Device.Common.CEnumDefine.EEditFlag.Normal
+                        Case Device.Common.CEnumDefine.EEditFlag.Registered
                             Call SetNodeText(NodeType.Normal, i)
-                        Case Device.Common.CEnumDefine.EEditFlag.Update
+                        Case Device.Common.CEnumDefine.EEditFlag.Modified
                             Call SetNodeText(NodeType.Edited, i)
                         Case Device.Common.CEnumDefine.EEditFlag.OnError
                             Call SetNodeText(NodeType.OnError, i)

@@ -681,7 +681,7 @@ Partial Public Class CParameterInfo
     ''' </summary>
     Private Function IsAdminSettingError(enmEditFlag As Device.Common.CEnumDefine.EEditFlag) As Boolean
         Select Case enmEditFlag
-            Case Device.Common.CEnumDefine.EEditFlag.Delete, Device.Common.CEnumDefine.EEditFlag.DeleteResist
+            Case Device.Common.CEnumDefine.EEditFlag.OnError, Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Return True
             Case Else
                 Return False

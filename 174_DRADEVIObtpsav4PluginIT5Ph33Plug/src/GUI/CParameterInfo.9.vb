@@ -18,7 +18,7 @@ Namespace GUI
         ''' </summary>
         Private Function IsAdminSettingEdited(ByVal enmEditFlag As DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag) As Boolean
             Select Case enmEditFlag
-                Case EEditFlag.Add, EEditFlag.Edited, EEditFlag.Delete
+                Case EEditFlag.Modified, EEditFlag.Modified, EEditFlag.Modified
                     IsAdminSettingEdited = True
                 Case Else
                     IsAdminSettingEdited = False

@@ -395,7 +395,7 @@ Namespace MainControl
                     ' "D3" pads to at least three digits: 1 becomes "001", 42 becomes "042", 999
                     ' stays "999", and 1000 to 2000 stay four digits, such as "2000".
                     mAbbr.AbbrNo = idx.ToString("D3")
-                    mAbbr.EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Append
+                    mAbbr.EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
                     .AbbrCollection.Add(mAbbr.Copy)
                 Next
 
@@ -404,7 +404,7 @@ Namespace MainControl
                     Dim mGroupAbbr As New DataObjectV67.Device.Address.CGroupAbbr
                     ' Group numbers run "001" to "100" through the same "D3" padding.
                     mGroupAbbr.GroupAbbrNo = idx.ToString("D3")
-                    mGroupAbbr.EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Append
+                    mGroupAbbr.EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
                     .GroupAbbrCollection.Add(mGroupAbbr.Copy)
                 Next
 
@@ -425,7 +425,7 @@ Namespace MainControl
 
                     ' Key numbers run "001" to "400".
                     mProgramKey.KeyNo = idx.ToString("D3")
-                    mProgramKey.EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Append
+                    mProgramKey.EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
                     .ProgramKeyCollection.Add(mProgramKey.Copy)
                 Next
 
@@ -441,7 +441,7 @@ Namespace MainControl
                     ' EditFlag Change, while the address book and program keys use Append.
                     mProgramPageName.Name = "PAGE" & idx.ToString
                     mProgramPageName.IsEntry = True
-                    mProgramPageName.EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Change
+                    mProgramPageName.EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                     .ProgramPageNameInf.ProgramPageNameList.Add(mProgramPageName.Copy)
                 Next
 

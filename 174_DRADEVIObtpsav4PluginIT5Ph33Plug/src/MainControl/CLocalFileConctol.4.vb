@@ -64,7 +64,7 @@ Namespace MainControl
             For i = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1
                 abbr = _Device.DeviceData.Address.AbbrCollection(i)
                 Select Case abbr.EditFlag
-                    Case EEditFlag.Original, EEditFlag.Add
+                    Case EEditFlag.Registered, EEditFlag.Appended
                         If abbr.SendConfiguration.AddressInfo.SendMode = "Box" Then
                             ' A BoxID that is Nothing or empty means no box is assigned yet, so
                             ' one is created and its ID written back to the address.
@@ -91,7 +91,7 @@ Namespace MainControl
             For i = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1
                 progKey = _Device.DeviceData.Address.ProgramKeyCollection(i)
                 Select Case progKey.EditFlag
-                    Case EEditFlag.Original, EEditFlag.Add
+                    Case EEditFlag.Registered, EEditFlag.Appended
                         If progKey.SendConfiguration.AddressInfo.SendMode = "Box" Then
                             If progKey.SendConfiguration.AddressInfo.BoxMode.BoxID Is Nothing OrElse progKey.SendConfiguration.AddressInfo.BoxMode.BoxID.Equals("") Then
                                 newBox = New DataObjectV67.Device.Box.CBoxInfo
@@ -114,19 +114,19 @@ Namespace MainControl
             For i = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1
                 abbr = _Device.DeviceData.Address.AbbrCollection(i)
                 Select Case abbr.EditFlag
-                    Case EEditFlag.Original, EEditFlag.Add
-                        abbr.EditFlag = EEditFlag.Update
+                    Case EEditFlag.Registered, EEditFlag.Appended
+                        abbr.EditFlag = EEditFlag.Modified
                         Utility.CAddressSetting.UpdateSmbData(abbr.SendConfiguration.AddressInfo)
                     ' A deleted entry keeps its slot and its number but is swapped for a blank
                     ' object flagged NoOperation. This way none of its old data is carried into
                     ' the exported file.
-                    Case EEditFlag.Delete
+                    Case EEditFlag.Deleted
                         '削除されたアドレス帳を削除アドレス帳として扱う為、新規のオブジェクトをCollectionに設定
                         Dim TmpAbbr As New DataObjectV67.Device.Address.CAbbr
                         '通番を設定
                         TmpAbbr.AbbrNo = abbr.AbbrNo
                         '持っているデータを引き継がない為、新規オブジェクトに通番以外を設定せず削除とし、入れなおし
-                        TmpAbbr.EditFlag = EEditFlag.NoOperation
+                        TmpAbbr.EditFlag = EEditFlag.Registered
                         abbr = TmpAbbr
                     Case Else
                 End Select
@@ -137,15 +137,15 @@ Namespace MainControl
             For i = 0 To _Device.DeviceData.Address.GroupAbbrCollection.Count - 1
                 groupAbbr = _Device.DeviceData.Address.GroupAbbrCollection(i)
                 Select Case groupAbbr.EditFlag
-                    Case EEditFlag.Original, EEditFlag.Add
-                        groupAbbr.EditFlag = EEditFlag.Update
-                    Case EEditFlag.Delete
+                    Case EEditFlag.Registered, EEditFlag.Appended
+                        groupAbbr.EditFlag = EEditFlag.Modified
+                    Case EEditFlag.Deleted
                         '削除されたアドレス帳を削除アドレス帳として扱う為、新規のオブジェクトをCollectionに設定
                         Dim TmpAbbr As New DataObjectV67.Device.Address.CGroupAbbr
                         '通番を設定
                         TmpAbbr.GroupAbbrNo = groupAbbr.GroupAbbrNo
                         '持っているデータを引き継がない為、新規オブジェクトに通番以外を設定せず削除とし、入れなおし
-                        TmpAbbr.EditFlag = EEditFlag.NoOperation
+                        TmpAbbr.EditFlag = EEditFlag.Registered
                         groupAbbr = TmpAbbr
                     Case Else
                 End Select
@@ -156,17 +156,17 @@ Namespace MainControl
             For i = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1
                 progKey = _Device.DeviceData.Address.ProgramKeyCollection(i)
                 Select Case progKey.EditFlag
-                    Case EEditFlag.Original, EEditFlag.Add
-                        progKey.EditFlag = EEditFlag.Update
+                    Case EEditFlag.Registered, EEditFlag.Appended
+                        progKey.EditFlag = EEditFlag.Modified
                         Utility.CAddressSetting.UpdateSmbData(progKey.SendConfiguration.AddressInfo)
-                    Case EEditFlag.Delete
+                    Case EEditFlag.Deleted
                         '削除されたアドレス帳を削除アドレス帳として扱う為、新規のオブジェクトをCollectionに設定
                         Dim TmpAbbr As New DataObjectV67.Device.Address.CProgramKey
 
                         '通番を設定
                         TmpAbbr.KeyNo = progKey.KeyNo
                         '持っているデータを引き継がない為、新規オブジェクトに通番以外を設定せず削除とし、入れなおし
-                        TmpAbbr.EditFlag = EEditFlag.NoOperation
+                        TmpAbbr.EditFlag = EEditFlag.Registered
 
                         progKey = TmpAbbr
                     Case Else
@@ -177,14 +177,14 @@ Namespace MainControl
             For i = 0 To _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Count - 1
                 progPageName = _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(i)
                 Select Case progPageName.EditFlag
-                    Case EEditFlag.Original, EEditFlag.Add
-                        progPageName.EditFlag = EEditFlag.Update
-                    Case EEditFlag.Delete
+                    Case EEditFlag.Registered, EEditFlag.Appended
+                        progPageName.EditFlag = EEditFlag.Modified
+                    Case EEditFlag.Deleted
                         '削除されたアドレス帳を削除アドレス帳として扱う為、新規のオブジェクトをCollectionに設定
                         Dim TmpPageName As New DataObjectV67.Device.Address.Parameter.CProgramPageName
                         TmpPageName.Index = progPageName.Index
                         '持っているデータを引き継がない為、新規オブジェクトに通番以外を設定せず削除とし、入れなおし
-                        TmpPageName.EditFlag = EEditFlag.NoOperation
+                        TmpPageName.EditFlag = EEditFlag.Registered
                         progPageName = TmpPageName
                     Case Else
                 End Select
@@ -195,44 +195,44 @@ Namespace MainControl
             With _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan
                 For i = 0 To .SubjectSettingList.Count - 1
                     Select Case .SubjectSettingList(i).EditFlag
-                        Case EEditFlag.Original, EEditFlag.Add
-                            .SubjectSettingList(i).EditFlag = EEditFlag.Update
-                        Case EEditFlag.Delete
+                        Case EEditFlag.Registered, EEditFlag.Appended
+                            .SubjectSettingList(i).EditFlag = EEditFlag.Modified
+                        Case EEditFlag.Deleted
                             ' Only subject settings also get Entry set to "False" before their
                             ' data is cleared. The other scan lists are only cleared.
                             .SubjectSettingList(i).Entry = Boolean.FalseString
                             .SubjectSettingList(i).ClearData()
-                            .SubjectSettingList(i).EditFlag = EEditFlag.NoOperation
+                            .SubjectSettingList(i).EditFlag = EEditFlag.Registered
                         Case Else
                     End Select
                 Next
                 For i = 0 To .ContentSettingList.Count - 1
                     Select Case .ContentSettingList(i).EditFlag
-                        Case EEditFlag.Original, EEditFlag.Add
-                            .ContentSettingList(i).EditFlag = EEditFlag.Update
-                        Case EEditFlag.Delete
+                        Case EEditFlag.Registered, EEditFlag.Appended
+                            .ContentSettingList(i).EditFlag = EEditFlag.Modified
+                        Case EEditFlag.Deleted
                             .ContentSettingList(i).ClearData()
-                            .ContentSettingList(i).EditFlag = EEditFlag.NoOperation
+                            .ContentSettingList(i).EditFlag = EEditFlag.Registered
                         Case Else
                     End Select
                 Next
                 For i = 0 To .PrefixSettingList.Count - 1
                     Select Case .PrefixSettingList(i).EditFlag
-                        Case EEditFlag.Original, EEditFlag.Add
-                            .PrefixSettingList(i).EditFlag = EEditFlag.Update
-                        Case EEditFlag.Delete
+                        Case EEditFlag.Registered, EEditFlag.Appended
+                            .PrefixSettingList(i).EditFlag = EEditFlag.Modified
+                        Case EEditFlag.Deleted
                             .PrefixSettingList(i).ClearData()
-                            .PrefixSettingList(i).EditFlag = EEditFlag.NoOperation
+                            .PrefixSettingList(i).EditFlag = EEditFlag.Registered
                         Case Else
                     End Select
                 Next
                 For i = 0 To .SuffixSettingList.Count - 1
                     Select Case .SuffixSettingList(i).EditFlag
-                        Case EEditFlag.Original, EEditFlag.Add
-                            .SuffixSettingList(i).EditFlag = EEditFlag.Update
-                        Case EEditFlag.Delete
+                        Case EEditFlag.Registered, EEditFlag.Appended
+                            .SuffixSettingList(i).EditFlag = EEditFlag.Modified
+                        Case EEditFlag.Deleted
                             .SuffixSettingList(i).ClearData()
-                            .SuffixSettingList(i).EditFlag = EEditFlag.NoOperation
+                            .SuffixSettingList(i).EditFlag = EEditFlag.Registered
                         Case Else
                     End Select
                 Next
@@ -243,7 +243,7 @@ Namespace MainControl
             Utility.CAuthSetting.UpdateSmbData(_Device.DeviceData.Authentication.AuthSetting)
 
             ' The authentication setting is always flagged Update, whether or not it was edited.
-            _Device.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Update
+            _Device.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Modified
             '' 拡張認証設定（認証＆プリント）
             If _Device.DeviceData.Authentication.AuthSetting.AuthAndPrintSetting.IsAuthAndPrintEnable Then
                 ' The job store mode always mirrors the authenticate-and-print switch.
@@ -252,8 +252,8 @@ Namespace MainControl
                 _Device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.PrinterJobStoreMode = "Off"
             End If
 
-            _Device.DeviceData.Authentication.AuthSetting.ServerEditFlag = EEditFlag.Update
-            _Device.DeviceData.Authentication.AuthSetting.AuthDataSearch.EditFlag = EEditFlag.Update
+            _Device.DeviceData.Authentication.AuthSetting.ServerEditFlag = EEditFlag.Modified
+            _Device.DeviceData.Authentication.AuthSetting.AuthDataSearch.EditFlag = EEditFlag.Modified
 
             Dim delAuthUserTable As New Hashtable
             Dim createdBoxTable As New Hashtable
@@ -262,9 +262,9 @@ Namespace MainControl
             For i = _Device.DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
                 user = _Device.DeviceData.Authentication.UserCollection.Item(i)
                 Select Case user.EditFlag
-                    Case EEditFlag.Original, EEditFlag.Update
-                    Case EEditFlag.Add
-                    Case EEditFlag.Delete
+                    Case EEditFlag.Registered, EEditFlag.Modified
+                    Case EEditFlag.Appended
+                    Case EEditFlag.Deleted
                         If user.AuthUserSetting.BoxOperation = "Delete" Then
                             ' Hashtable.Add throws if two deleted users share an AuthNo. The
                             ' lookup uses AuthNo values from before the renumbering below.
@@ -344,7 +344,7 @@ Namespace MainControl
                         user = _Device.DeviceData.Authentication.UserCollection.Item(i)
 
                         Select Case user.EditFlag
-                            Case EEditFlag.Add
+                            Case EEditFlag.Appended
                             Case Else
                                 Continue For
                         End Select
@@ -368,8 +368,8 @@ Namespace MainControl
             For i = _Device.DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
                 user = _Device.DeviceData.Authentication.UserCollection.Item(i)
                 Select Case user.EditFlag
-                    Case EEditFlag.Original, EEditFlag.Update, EEditFlag.Add
-                        user.EditFlag = EEditFlag.Update
+                    Case EEditFlag.Registered, EEditFlag.Modified, EEditFlag.Appended
+                        user.EditFlag = EEditFlag.Modified
 
                         ' USBカード仕様の場合（device_usb_card_authに情報があるので当てはめ）
                         If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.IsBiometric() Then
@@ -413,8 +413,8 @@ Namespace MainControl
             For i = _Device.DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
                 track = _Device.DeviceData.Authentication.TrackCollection(i)
                 Select Case track.EditFlag
-                    Case EEditFlag.Original, EEditFlag.Update, EEditFlag.Add
-                    Case EEditFlag.Delete
+                    Case EEditFlag.Registered, EEditFlag.Modified, EEditFlag.Appended
+                    Case EEditFlag.Deleted
                         If track.TrackSetting.TrackName IsNot Nothing AndAlso track.TrackSetting.TrackName.Length > 0 Then
                             delTrackNameList.Add(track.TrackSetting.TrackName)
                         End If
@@ -438,8 +438,8 @@ Namespace MainControl
             For i = _Device.DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
                 track = _Device.DeviceData.Authentication.TrackCollection(i)
                 Select Case track.EditFlag
-                    Case EEditFlag.Original, EEditFlag.Add, EEditFlag.Update
-                        track.EditFlag = EEditFlag.Update
+                    Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
+                        track.EditFlag = EEditFlag.Modified
                     Case Else
                 End Select
                 _Device.DeviceData.Authentication.TrackCollection(i) = track
@@ -460,10 +460,10 @@ Namespace MainControl
             For i = 0 To _Device.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Count - 1
                 AuthSvr = _Device.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(i)
                 Select Case AuthSvr.EditFlag
-                    Case EEditFlag.Original, EEditFlag.Add, EEditFlag.Update
-                        AuthSvr.EditFlag = EEditFlag.Update
+                    Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
+                        AuthSvr.EditFlag = EEditFlag.Modified
                         AuthSvr.IsEntryInfo = True
-                    Case EEditFlag.Delete
+                    Case EEditFlag.Deleted
                         ' 登録されていないが、編集フラグを消すと差分としてわからないので念のため行う
                         ' 以降での操作がないため、削除件数をカウントしない
                         Dim TmpAuthSvr As New DataObjectV67.Device.UserAuth.Parameter.CAuthenticationServerInfo
@@ -472,7 +472,7 @@ Namespace MainControl
                         ' 非登録
                         TmpAuthSvr.IsEntryInfo = False
                         ' 編集フラグを消す
-                        TmpAuthSvr.EditFlag = EEditFlag.NoOperation
+                        TmpAuthSvr.EditFlag = EEditFlag.Registered
                         AuthSvr = TmpAuthSvr
                 End Select
                 _Device.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(i) = AuthSvr

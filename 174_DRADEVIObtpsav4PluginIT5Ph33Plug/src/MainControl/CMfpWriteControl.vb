@@ -110,18 +110,18 @@ Namespace MainControl
             For i = 0 To targetData.Address.AbbrCollection.Count - 1
                 ' Entries with any other edit flag are passed through without SMB conversion.
                 Select Case targetData.Address.AbbrCollection(i).EditFlag
-                    Case CEnumDefine.EEditFlag.NEW, CEnumDefine.EEditFlag.NONE
+                    Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                         Utility.CAddressSetting.UpdateSmbData(targetData.Address.AbbrCollection(i).SendConfiguration.AddressInfo)
                 End Select
             Next
             For i = 0 To targetData.Address.ProgramKeyCollection.Count - 1
                 Select Case targetData.Address.ProgramKeyCollection(i).EditFlag
-                    Case CEnumDefine.EEditFlag.NEW, CEnumDefine.EEditFlag.NONE
+                    Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                         Utility.CAddressSetting.UpdateSmbData(targetData.Address.ProgramKeyCollection(i).SendConfiguration.AddressInfo)
                 End Select
             Next
             '設定が取得されていなかったら
-            If targetData.Authentication.AuthSetting.EditFlag = CEnumDefine.EEditFlag.NONE Then
+            If targetData.Authentication.AuthSetting.EditFlag = CEnumDefine.EEditFlag.Modified Then
                 Utility.CAuthSetting.UpdateSmbData(targetData.Authentication.AuthSetting)
             End If
             ' Windows network settings are converted only when that function was loaded for this

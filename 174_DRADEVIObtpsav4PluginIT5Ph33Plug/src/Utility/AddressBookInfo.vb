@@ -24,7 +24,7 @@ Namespace Utility
             ' On failure the passed entry is marked EditError and strErrorResource is filled. On
             ' success neither is touched.
             If Define.Validater.Execute(objUserInfo) = False Then
-                objUserInfo.EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EditFlag_EditError
+                objUserInfo.EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
                 ' The status and format pattern are read straight after the failed Execute, so
                 ' they describe this entry.
                 strErrorResource = CValidateError.ToResource(Define.Validater.ErrorStatus, Define.Validater.ErrorFormatPatternValue)
@@ -146,9 +146,9 @@ Namespace Utility
                         ' collections must list the same slots in the same order, and the original
                         ' must hold at least as many items as the edited one.
                         If objAbbrOriginalCollection.Item(intIndexAbbrCollection).IsEntry Then
-                            .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EditFlag_DelInfo
+                            .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Else
-                            .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EditFlag_AddError
+                            .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         End If
                     ' Entries that are neither in error nor filled keep their flag and contents
                     ' unchanged.
@@ -158,10 +158,10 @@ Namespace Utility
                         ' flag that call leaves. A flag of Add becomes AddError, and any other
                         ' flag becomes DelInfo.
                         Select Case .EditFlag
-                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EditFlag_Add
-                                .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EditFlag_AddError
+                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
+                                .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             Case Else
-                                .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EditFlag_DelInfo
+                                .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
                         End Select
                     End If
                 End With
@@ -177,19 +177,19 @@ Namespace Utility
                     If .IsError() Then
                         .SetDefault(False)
                         If objGroupAbbrOriginalCollection.Item(intIndexGroupAbbrCollection).IsEntry Then
-                            .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EditFlag_DelInfo
+                            .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                         Else
-                            .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EditFlag_AddError
+                            .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                         End If
                     ElseIf .IsEntry() Then
                         .SetDefault(False)
                         Select Case .EditFlag
-                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EditFlag_Add
-                                .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EditFlag_AddError
+                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
+                                .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             Case Else
-                                .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EditFlag_DelInfo
+                                .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
                         End Select
                     End If
                 End With
@@ -205,17 +205,17 @@ Namespace Utility
                     If .IsError() Then
                         .SetDefault(False)
                         If objProgramKeyOriginalCollection.Item(intIndexProgramKeyCollection).IsEntry Then
-                            .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EditFlag_DelInfo
+                            .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Else
-                            .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EditFlag_AddError
+                            .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         End If
                     ElseIf .IsEntry() Then
                         .SetDefault(False)
                         Select Case .EditFlag
-                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EditFlag_Add
-                                .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EditFlag_AddError
+                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
+                                .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             Case Else
-                                .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EditFlag_DelInfo
+                                .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
                         End Select
                     End If
                 End With

@@ -105,7 +105,7 @@ Public Class CAbbr
         For Each objAbbr In objAbbrCollection
             With objAbbr
                 If (.IsEntry AndAlso Not Validator(objAbbr, validateMessage, sUseBoxID, devDate, IsPrefixSuffix)) Then
-                    .EditFlag = CEnumDefine.EEditFlag.IsInvalid
+                    .EditFlag = CEnumDefine.EEditFlag.OnError
                 End If
             End With
         Next
@@ -189,7 +189,7 @@ Public Class CAbbr
         For Each objAbbr In objAbbrCollection
             With objAbbr
                 Select Case .EditFlag
-                    Case CEnumDefine.EEditFlag.IsEdited, CEnumDefine.EEditFlag.Original, CEnumDefine.EEditFlag.IsError
+                    Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Appended
                         ' Validate Error, the class is "EntryErrorData"
                         intEntryCount += 1
                 End Select
@@ -499,7 +499,7 @@ Public Class CAbbr
         Dim EditSendModeType As CEnumDefine.SendGroupType = GetSendGroupType(objEditAbbr.SendConfiguration.AddressInfo.SendMode)
         ' 20090927 No 3 BugFix #1145 Begin
         ' If this Abbr is just add or delete Nothing change to link
-        If objEditAbbr.EditFlag = CEnumDefine.EEditFlag.Delete Then
+        If objEditAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
             Return DialogResult.OK
         End If
         ' 20090927 No 3 BugFix #1145 End
@@ -540,9 +540,9 @@ Public Class CAbbr
                                 .AbbrNoList.RemoveAt(intDeleteIndex)
                                 ' After an error group loses the number, its flag goes back to
                                 ' Original.
-                                If .EditFlag = CEnumDefine.EEditFlag.IsError Then
+                                If .EditFlag = CEnumDefine.EEditFlag.Appended Then
                                     ' 20091001 No 10 BugFix #1148 Begin
-                                    .EditFlag = CEnumDefine.EEditFlag.Original
+                                    .EditFlag = CEnumDefine.EEditFlag.Registered
                                     ' 20091001 No 10 BugFix #1148 End
                                 End If
                                 intAbbrCount -= 1
@@ -636,11 +636,11 @@ Public Class CAbbr
         For intFromCopyDataIndex As Integer = 0 To objFromData.Count - 1
 
             For intToIndex As Integer = intSelectedIndex To objToData.Count - 1
-                If objToData(intToIndex).EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If objToData(intToIndex).EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
 
                     ' The source object itself is stored in the target slot. It takes over that
                     ' slot's AbbrNo and is marked IsEdited.
-                    objFromData(intFromCopyDataIndex).EditFlag = CEnumDefine.EEditFlag.IsEdited
+                    objFromData(intFromCopyDataIndex).EditFlag = CEnumDefine.EEditFlag.Modified
                     objFromData(intFromCopyDataIndex).AbbrNo = objToData(intToIndex).AbbrNo
 
                     objToData(intToIndex) = objFromData(intFromCopyDataIndex)
@@ -684,7 +684,7 @@ Public Class CAbbr
                     ' The LocalBox check is forced on with "True". The local clock stands in as
                     ' the device date for the certificate expiry check.
                     If Not Validator(objToData(intToIndex), strErrorResource, Boolean.TrueString, Now.ToString, IsPrefixSuffix) Then
-                        objToData(intToIndex).EditFlag = CEnumDefine.EEditFlag.IsInvalid
+                        objToData(intToIndex).EditFlag = CEnumDefine.EEditFlag.OnError
                     End If
 
                     ' The next source starts scanning after the slot just filled, so no slot is
@@ -713,10 +713,10 @@ Public Class CAbbr
         For Each objAbbr In objAbbrCollection
             With objAbbr
                 Select Case .EditFlag
-                    Case CEnumDefine.EEditFlag.IsEdited _
-                    , CEnumDefine.EEditFlag.Original _
-                    , CEnumDefine.EEditFlag.IsError _
-                    , CEnumDefine.EEditFlag.Ready
+                    Case CEnumDefine.EEditFlag.Registered _
+                    , CEnumDefine.EEditFlag.Modified _
+                    , CEnumDefine.EEditFlag.Appended _
+                    , CEnumDefine.EEditFlag.Appended
                         ' Validate Error, the class is "EntryErrorData"
                         intEntryCount += 1
                 End Select

@@ -102,7 +102,7 @@ Namespace Utility
 					' result per row.
 					If Validator(.Item(i), i, objAuthenticationServerInfoList, strErrorResource) = False Then
 						' This replaces the Modify_Error set by Validator for duplicates.
-						.Item(i).EditFlag = EEditFlag.Entry_Error
+						.Item(i).EditFlag = EEditFlag.OnError
 					End If
 				Next
 			End With
@@ -125,7 +125,7 @@ Namespace Utility
 			' over a duplicate.
 			If IsDuplicate(objAuthenticationServerInfo, intListIndex, objAuthenticationServerInfoList) Then
 
-				objAuthenticationServerInfo.EditFlag = EEditFlag.Modify_Error
+				objAuthenticationServerInfo.EditFlag = EEditFlag.OnError
 
 				strErrorResource = "ValidateError_ServerNameDuplicated"
 				' Points the error at the ServerName field.

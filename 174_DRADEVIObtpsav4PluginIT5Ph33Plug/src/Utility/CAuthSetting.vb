@@ -159,7 +159,7 @@ Namespace Utility
             If SecurityValidator(objAuthSetting, objSecurity, strSecurityErrorResourceList, objSecurityErrorItemList) = False Then
                 ' Only a security failure marks the whole setting as Error. A general validation
                 ' failure leaves EditFlag as it was.
-                objAuthSetting.EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Error
+                objAuthSetting.EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                 Return False
             End If
 

@@ -48,9 +48,9 @@ Public Class CGroupAbbr
 
         For Each objDataGroupAbbr As DataObjectV67.Device.Address.CGroupAbbr In objGroupAbbrCollection
             Select Case objDataGroupAbbr.EditFlag
-                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eEntry, _
-                     DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eAdd, _
-                     DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eChange
+                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                     DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                     DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
                     intEntryCount += 1
             End Select
         Next
@@ -113,7 +113,7 @@ Public Class CGroupAbbr
                 If blnResult = True Then
                     With objGroupAbbr
                         If .AbbrNoList.Count > 0 Then
-                            .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eEntry
+                            .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
                         Else
                             ' The flag is read before SetDefault so that the choice below uses the
                             ' state the group had before the reset.
@@ -124,10 +124,10 @@ Public Class CGroupAbbr
                                 ' A group that was only added locally (eAdd) goes back to
                                 ' eNoEntry. Any other emptied group becomes eDeleted, and only
                                 ' those lose their TSI links.
-                                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eAdd
-                                    .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eNoEntry
+                                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+                                    .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 Case Else
-                                    .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eDeleted
+                                    .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                                     ' IsChkAbbr is False, so only TSI entries that point at this
                                     ' group itself are cleared, not entries that point at its
@@ -226,7 +226,7 @@ END_IsFoundLinkAbbrData:
                   objProgramKeyCollection As DataObjectV67.Device.Address.CProgramKeyCollection, _
                   objParameterInfo As GUI.CParameterInfo) As DialogResult
 
-        If objEditGroupAbbr.EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eNoEntry Then
+        If objEditGroupAbbr.EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted Then
             Return DialogResult.OK
         End If
 
@@ -266,16 +266,16 @@ END_IsFoundLinkAbbrData:
             ' eEntry and eChange become eDeleted. eAdd, eError and eRecover become eNoEntry. Any
             ' other flag is kept. The reset and program key unlinking below run in every case.
             Select Case .EditFlag
-                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eEntry, _
-                     DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eChange
-                    .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eDeleted
+                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                     DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
+                    .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eAdd
-                    .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eNoEntry
+                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+                    .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eError, _
-                     DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eRecover
-                    .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eNoEntry
+                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError, _
+                     DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
+                    .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
             End Select
 
             .SetDefault(False)

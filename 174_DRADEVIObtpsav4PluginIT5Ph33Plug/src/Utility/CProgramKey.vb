@@ -151,7 +151,7 @@ Public Class CProgramKey
                     ' False skips the model check and the None send mode check for imported data.
                     ' strTemp is reset inside Validator on every call, so reusing it is harmless.
                     If Validator(objProgramKey, strTemp, sUseBoxID, False, devDate, IsPrefixSuffix) = False Then
-                       .EditFlag = CEnumDefine.EEditFlag.Error
+                       .EditFlag = CEnumDefine.EEditFlag.NotRegistered
                     End If
                 End If
             End With
@@ -170,7 +170,7 @@ Public Class CProgramKey
         For Each objProgramKey As DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.CProgramKey In objProgramKeyCollection
             Select Case objProgramKey.EditFlag
                 ' Only None, Add and Move count as registered entries.
-                Case CEnumDefine.EEditFlag.None, CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Move
+                Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Appended
                     intEntryCount += 1
             End Select
         Next objProgramKey
@@ -263,10 +263,10 @@ Public Class CProgramKey
                         ' A key flagged Add becomes Undefined. Any other flag, including Error and
                         ' Undefined, becomes Delete.
                         Select Case intTempEditFlag
-                            Case CEnumDefine.EEditFlag.Add
-                                .EditFlag = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Undefined
+                            Case CEnumDefine.EEditFlag.Modified
+                                .EditFlag = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
                             Case Else
-                                .EditFlag = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
+                                .EditFlag = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
                         End Select
                     End If
                 End If
@@ -349,10 +349,10 @@ Public Class CProgramKey
                         intTempEditFlag = .EditFlag
                         .SetDefault(False)
                         Select Case intTempEditFlag
-                            Case CEnumDefine.EEditFlag.Add
-                                .EditFlag = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Undefined
+                            Case CEnumDefine.EEditFlag.Modified
+                                .EditFlag = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
                             Case Else
-                                .EditFlag = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
+                                .EditFlag = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
                         End Select
                     End If
                 End If
@@ -1575,14 +1575,14 @@ Public Class CProgramKey
             ' None and Move become Delete; Add, Error and Warning become Undefined; Delete and
             ' Undefined keep their flag. The name is cleared in every case.
             Select Case .EditFlag
-                Case CEnumDefine.EEditFlag.None, CEnumDefine.EEditFlag.Move
-                    .EditFlag = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended
+                    .EditFlag = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
 
-                Case CEnumDefine.EEditFlag.Add
-                    .EditFlag = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Undefined
+                Case CEnumDefine.EEditFlag.Modified
+                    .EditFlag = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
 
-                Case CEnumDefine.EEditFlag.Error, CEnumDefine.EEditFlag.Warning
-                    .EditFlag = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Undefined
+                Case CEnumDefine.EEditFlag.NotRegistered, CEnumDefine.EEditFlag.NotRegistered
+                    .EditFlag = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
 
             End Select
             .Name = ""

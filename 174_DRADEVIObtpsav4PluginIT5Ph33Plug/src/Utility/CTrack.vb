@@ -39,7 +39,7 @@ Public Class CTrack
         ' Checks run in a fixed order: settings, then the password rule, then duplicates. The
         ' first failure sets the entry's flag and error key, and the later checks are skipped.
         If Define.Validater.Execute(objAuthSetting, objTrackInfo.TrackSetting) = False Then
-            objTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.ERROR
+            objTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.OnError
             '設定値が不正の場合はエラー
             strErrorResource = CValidateError.ToResource(Define.Validater.ErrorStatus, _
                                                          Define.Validater.ErrorFormatPatternValue)
@@ -49,7 +49,7 @@ Public Class CTrack
         If Not SecurityValidator(objTrackInfo, objSecurity) Then
             'セキュリティが合わない場合はエラー
             Define.Validater.ErrorItem_TRACK_SETTING = Define.Constant.Fixed.TRACK_SETTING.TrackPassword
-            objTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.ERROR
+            objTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.OnError
             strErrorResource = "Error_PasswordAgreement_Variable"
             Return False
         End If
@@ -61,7 +61,7 @@ Public Class CTrack
                        objAuthSetting.TrackMode.TrackType) Then
             ' A duplicate is flagged DUPLICATE rather than ERROR, so the two cases stay
             ' distinguishable in the edit state.
-            objTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.DUPLICATE
+            objTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             ' The field and message follow the same track-type rule that IsDuplicate used to
             ' compare.
             If objAuthSetting.TrackMode.TrackType = "Password" Then
@@ -88,7 +88,7 @@ Public Class CTrack
         For Each objTrackInfo As Device.UserAuth.CTrackInfo In objTrackCollection
             ' Only entries marked NEW_ITEM are normalised and validated. Entries already on the
             ' device are left unchanged.
-            If objTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.NEW_ITEM Then
+            If objTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.Appended Then
                 With objTrackInfo
                     InitLimitValue(.TrackSetting, IsMonochrome)
                 End With
@@ -122,7 +122,7 @@ Public Class CTrack
                 End If
 
                 ' Deleted entries keep their DELETED flag and are neither validated nor compared.
-                If .Item(intIndex).EditFlag <> Common.CEnumDefine.EEditFlag.DELETED Then
+                If .Item(intIndex).EditFlag <> Common.CEnumDefine.EEditFlag.Deleted Then
                     ' A failed validation keeps the ERROR or DUPLICATE flag that Validator set.
                     ' Flags are only recalculated here on success.
                     If Validator(objAuthSetting, objSecurity, .Item(intIndex), intIndex, objTrackCollection, strErrorResource) = True Then
@@ -133,12 +133,12 @@ Public Class CTrack
                             ' An entry equal to the original at the same index goes back to
                             ' NO_OPERATE, so an edit that is undone is not reported as a change.
                             If .Item(intIndex).Equals(objOriginalTrackCollection.Item(intIndex)) = True Then
-                                .Item(intIndex).EditFlag = Common.CEnumDefine.EEditFlag.NO_OPERATE
+                                .Item(intIndex).EditFlag = Common.CEnumDefine.EEditFlag.Registered
                             Else
-                                .Item(intIndex).EditFlag = Common.CEnumDefine.EEditFlag.CHANGED
+                                .Item(intIndex).EditFlag = Common.CEnumDefine.EEditFlag.Modified
                             End If
                         Else
-                            .Item(intIndex).EditFlag = Common.CEnumDefine.EEditFlag.NEW_ITEM
+                            .Item(intIndex).EditFlag = Common.CEnumDefine.EEditFlag.Appended
                         End If
                     End If
                 End If
@@ -279,7 +279,7 @@ Public Class CTrack
         For i = 0 To objFromData.Count - 1
             ' Every copied entry is marked NEW_ITEM. The source entries are changed in place
             ' before they are added.
-            objFromData.Item(i).EditFlag = Common.CEnumDefine.EEditFlag.NEW_ITEM
+            objFromData.Item(i).EditFlag = Common.CEnumDefine.EEditFlag.Appended
 
             ' Exactly one reset happens: either permissions are returned to full use, or the usage
             ' counters are zeroed.

@@ -125,7 +125,7 @@ Namespace Utility
 			If Not DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Define.Validater.Execute(objUserInfo.AuthUserSetting) Then
 				' Checks run in this order: characters, password, track, name, card. The first
 				' failure returns at once, so only one error resource is reported per user.
-				objUserInfo.EditFlag = CEnumDefine.EEditFlag.VALIDATE_ERROR
+				objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnError
 				strErrorResource = Define.Validater.ErrorStatus.ToResource(Define.Validater.ErrorFormatPatternValue)
 				Return False
 			End If
@@ -136,7 +136,7 @@ Namespace Utility
 				' passes unless high security or password agreement is on.
 				If SecurityValidator(objUserInfo, objSecurity) = False Then
 					Define.Validater.ErrorItem_AUTH_USER_SETTING = Define.Constant.Fixed.AUTH_USER_SETTING.Password
-					objUserInfo.EditFlag = CEnumDefine.EEditFlag.VALIDATE_ERROR
+					objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnError
 					strErrorResource = "Error_PasswordAgreement_Variable"
 					Return False
 				End If
@@ -158,7 +158,7 @@ Namespace Utility
 					Next
 
 					If blnHasName = False Then
-						objUserInfo.EditFlag = CEnumDefine.EEditFlag.VALIDATE_ERROR
+						objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnError
 						strErrorResource = "ValidateError_TrackNameNoEntry"
 						Return False
 					End If
@@ -196,7 +196,7 @@ Namespace Utility
 				If intCompareNameResult > -1 Then
 					' A name clash is flagged DUPLICATE_ERROR, unlike the other checks, which set
 					' VALIDATE_ERROR.
-					objUserInfo.EditFlag = CEnumDefine.EEditFlag.DUPLICATE_ERROR
+					objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnErrorDuplicate
 					strErrorResource = "ValidateError_UserNameDuplicated"
 					Return False
 				End If
@@ -385,7 +385,7 @@ Namespace Utility
 			' untouched.
 			For Each objUserInfo As CUserInfo In objUserCollection
                 Select Case objUserInfo.EditFlag
-                    Case CEnumDefine.EEditFlag.INSERT
+                    Case CEnumDefine.EEditFlag.Appended
                         If objUserInfo IsNot Nothing Then
                             Dim User As CUserInfo = objUserInfo
                             Dim objAuthUserSetting As CAuthUserSetting = User.AuthUserSetting
@@ -467,22 +467,22 @@ Namespace Utility
 					End If
 
 					'削除データ以外
-					If .Item(intIndex).EditFlag <> CEnumDefine.EEditFlag.DELETE Then
+					If .Item(intIndex).EditFlag <> CEnumDefine.EEditFlag.Deleted Then
 						' The index passed in lets Validator skip this row when looking for
 						' duplicates.
 						If Validator(.Item(intIndex), objSecurity, objAuthSetting, intIndex, objUserCollection, objTrackCollection, blnDoTrackSetting, strErrorResource, objDeviceInfo) = True Then
 							' Rows are matched to the original by position. For example, with 3
 							' original rows and 5 new rows, rows 3 and 4 become INSERT.
 							If intIndex > objOriginalUserCollection.Count - 1 Then
-								.Item(intIndex).EditFlag = CEnumDefine.EEditFlag.INSERT
+								.Item(intIndex).EditFlag = CEnumDefine.EEditFlag.Appended
 							Else
 								' A row equal to the original row at the same position goes back
 								' to NO_CHANGE. A row that fails validation keeps the error flag
 								' set by Validator.
 								If (.Item(intIndex).Equals(objOriginalUserCollection.Item(intIndex))) Then
-									.Item(intIndex).EditFlag = CEnumDefine.EEditFlag.NO_CHANGE
+									.Item(intIndex).EditFlag = CEnumDefine.EEditFlag.Registered
 								Else
-									.Item(intIndex).EditFlag = CEnumDefine.EEditFlag.CHANGE
+									.Item(intIndex).EditFlag = CEnumDefine.EEditFlag.Modified
 								End If
 							End If
 						End If
@@ -630,7 +630,7 @@ Namespace Utility
 			For intLoop As Integer = 0 To objFromData.Count - 1
 
 				'この設定でデバイスのユーザー情報をすべて初期化する
-				objFromData.Item(intLoop).EditFlag = CEnumDefine.EEditFlag.INSERT
+				objFromData.Item(intLoop).EditFlag = CEnumDefine.EEditFlag.Appended
 
 				'Referグループ情報を初期化
 				InitReferGroupList(objFromData.Item(intLoop))

@@ -213,11 +213,11 @@ Public Class AuthRestoreConfirmPanel
                 Return CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
             Case CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                 Return CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
-            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuth, CAuthSetting.EAuthModeSimple_MideVan.UserAuthPasswordVerify, CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordVerify, CAuthSetting.EAuthModeSimple_MideVan.IcPasswordVerify
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuth, CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer, CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer, CAuthSetting.EAuthModeSimple_MideVan.Server
                 Return CResource.GetResource("AuthModeSimple_UserAuth", "", "")
-            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackPasswordVerify, CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnlyVerify, CAuthSetting.EAuthModeSimple_MideVan.IcCardAuth
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer, CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer, CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                 Return CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-            Case CAuthSetting.EAuthModeSimple_MideVan.IcCardAuthAndUserAuth
+            Case CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                 Return ""
             Case Else
                 Return ""

@@ -50,11 +50,11 @@ Public Class CWizardResource
                 Return Library.CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
             Case Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                 Return Library.CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
-            Case Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.User
+            Case Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth
                 Return Library.CResource.GetResource("AuthModeSimple_UserAuth", "", "")
             Case Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                 Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-            Case Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DeviceAndExtServer
+            Case Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                 Return Library.CResource.GetResource("AuthModeSimple_DeviceAndExtServer", "", "")
             Case Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                 Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrackAndExtServer", "", "")
@@ -66,7 +66,7 @@ Public Class CWizardResource
                 Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndServer", "", "")
             Case Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                 Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrackAndServer", "", "")
-            Case Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.IC2Card
+            Case Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ErrorMode
                 Return ""
             Case Else
                 Return ""

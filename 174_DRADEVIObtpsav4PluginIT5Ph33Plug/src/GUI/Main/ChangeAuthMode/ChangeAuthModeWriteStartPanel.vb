@@ -88,7 +88,7 @@ Public Class ChangeAuthModeWriteStartPanel
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <remarks></remarks>
-    Public Event OnButtonEnableChanged() Implements IWizardPanel.OnButtonEnableChanged
+    Public Event OnButtonEnableChanged(ByVal sender As Object) Implements IWizardPanel.OnButtonEnableChanged
 #End Region
 
     ''' <summary>

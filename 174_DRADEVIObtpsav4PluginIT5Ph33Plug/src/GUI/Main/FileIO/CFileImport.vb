@@ -225,16 +225,16 @@ Namespace GUI.Main.FileIO
                 ' If either side uses the cloth-binding or supplies simple mode, both must use the
                 ' same mode. This block and the next check the file side and the device side in
                 ' turn. The device side is read from DeviceData, not DeviceDataB02.
-                If _CurrentDeviceImport.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SPC_CLOTH_BINDING OrElse _
-                    _CurrentDeviceImport.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SPC_SUPPLIES Then
+                If _CurrentDeviceImport.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer OrElse _
+                    _CurrentDeviceImport.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer Then
                     If _CurrentDeviceImport.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> _
                         _CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan Then
                         _Ret = False
                         Me.bAuthType = True
                     End If
                 End If
-                If _CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SPC_CLOTH_BINDING OrElse _
-                    _CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SPC_SUPPLIES Then
+                If _CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer OrElse _
+                    _CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer Then
                     If _CurrentDeviceImport.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> _
                         _CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan Then
                         _Ret = False
@@ -306,50 +306,50 @@ Namespace GUI.Main.FileIO
             ' In the working DeviceData, read-only entries become eNoEdit. All other flags are
             ' kept.
             For k = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1
-                If _Device.DeviceData.Address.AbbrCollection(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eEdd_Read_Only Then
-                    _Device.DeviceData.Address.AbbrCollection(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eNoEdit
+                If _Device.DeviceData.Address.AbbrCollection(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended Then
+                    _Device.DeviceData.Address.AbbrCollection(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
 
             For k = 0 To _Device.DeviceData.Address.GroupAbbrCollection.Count - 1
-                If _Device.DeviceData.Address.GroupAbbrCollection(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eEdd_Read_Only Then
-                    _Device.DeviceData.Address.GroupAbbrCollection(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eNoEdit
+                If _Device.DeviceData.Address.GroupAbbrCollection(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended Then
+                    _Device.DeviceData.Address.GroupAbbrCollection(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
 
             For k = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1
-                If _Device.DeviceData.Address.ProgramKeyCollection(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eEdd_Read_Only Then
-                    _Device.DeviceData.Address.ProgramKeyCollection(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eNoEdit
+                If _Device.DeviceData.Address.ProgramKeyCollection(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended Then
+                    _Device.DeviceData.Address.ProgramKeyCollection(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
 
             For k = 0 To _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Count - 1
-                If _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eEdd_Read_Only Then
-                    _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eNoEdit
+                If _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended Then
+                    _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
 
             For k = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eEdd_Read_Only Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eNoEdit
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
 
             For k = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eEdd_Read_Only Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eNoEdit
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
 
             For k = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eEdd_Read_Only Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eNoEdit
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
 
             For k = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eEdd_Read_Only Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eNoEdit
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
 
@@ -358,43 +358,43 @@ Namespace GUI.Main.FileIO
             ' still holds it.
             For k = 0 To _Device.DeviceDataB02.Address.AbbrCollection.Count - 1
                 _Device.DeviceDataB02.Address.AbbrCollection(k) = New v4.DataObjectV67.Device.Address.CAbbr
-                _Device.DeviceDataB02.Address.AbbrCollection(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eAdd
+                _Device.DeviceDataB02.Address.AbbrCollection(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
             Next
 
             For k = 0 To _Device.DeviceDataB02.Address.GroupAbbrCollection.Count - 1
                 _Device.DeviceDataB02.Address.GroupAbbrCollection(k) = New v4.DataObjectV67.Device.Address.CGroupAbbr
-                _Device.DeviceDataB02.Address.GroupAbbrCollection(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eAdd
+                _Device.DeviceDataB02.Address.GroupAbbrCollection(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
             Next
 
             For k = 0 To _Device.DeviceDataB02.Address.ProgramKeyCollection.Count - 1
                 _Device.DeviceDataB02.Address.ProgramKeyCollection(k) = New v4.DataObjectV67.Device.Address.CProgramKey
-                _Device.DeviceDataB02.Address.ProgramKeyCollection(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eAdd
+                _Device.DeviceDataB02.Address.ProgramKeyCollection(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
             Next
 
             For k = 0 To _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList.Count - 1
                 _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList(k) = New v4.DataObjectV67.Device.Address.Parameter.CProgramPageName
-                _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eAdd
+                _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
             Next
 
             For k = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(k) = New v4.DataObjectV67.Device.AdminSetting.Permanent.Parameter.CSubjectSetting
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eAdd
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
             Next
 
 
             For k = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(k) = New v4.DataObjectV67.Device.AdminSetting.Permanent.Parameter.CContentSetting
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eAdd
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
             Next
 
             For k = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(k) = New v4.DataObjectV67.Device.AdminSetting.Permanent.Parameter.CPrefixSetting
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eAdd
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
             Next
 
             For k = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(k) = New v4.DataObjectV67.Device.AdminSetting.Permanent.Parameter.CSuffixSetting
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eAdd
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(k).EditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
             Next
 
             ' This must run after the B02 reset above. Otherwise DeviceDataB01 would keep the

@@ -143,12 +143,12 @@ Public Class MfpBoxList
                     lviCurItem = .Items.Add(Me.GetItemData(Me.UserBoxObject(i), 0))
 
                     '編集状態：追加、修正、削除
-                    If Me.UserBoxObject(i).EditFlag = CEnumDefine.EEditFlag.Add Then
-                        lviCurItem.Text = Me.m_ParameterInfo.GetStatusMessage(CEnumDefine.EEditFlag.Add)
-                    ElseIf Me.UserBoxObject(i).EditFlag = CEnumDefine.EEditFlag.FromDevice Then
-                        lviCurItem.Text = Me.m_ParameterInfo.GetStatusMessage(CEnumDefine.EEditFlag.FromDevice)
+                    If Me.UserBoxObject(i).EditFlag = CEnumDefine.EEditFlag.Appended Then
+                        lviCurItem.Text = Me.m_ParameterInfo.GetStatusMessage(CEnumDefine.EEditFlag.Appended)
+                    ElseIf Me.UserBoxObject(i).EditFlag = CEnumDefine.EEditFlag.Registered Then
+                        lviCurItem.Text = Me.m_ParameterInfo.GetStatusMessage(CEnumDefine.EEditFlag.Registered)
                     Else
-                        lviCurItem.Text = Me.m_ParameterInfo.GetStatusMessage(CEnumDefine.EEditFlag.FromFile)
+                        lviCurItem.Text = Me.m_ParameterInfo.GetStatusMessage(CEnumDefine.EEditFlag.Modified)
                     End If
 
                     With lviCurItem

@@ -357,8 +357,8 @@ Public Class CResultCounterLimitSetting
 
             End With
             ' Once any limit changes, an entry flagged UpdateNotApproval is switched to NotChange.
-            If (blnChangeTotal Or blnChangeColor Or blnChangeBw) AndAlso .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.UpdateNotApproval Then
-                .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotChange
+            If (blnChangeTotal Or blnChangeColor Or blnChangeBw) AndAlso .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
             End If
         End With
     End Sub
@@ -389,8 +389,8 @@ Public Class CResultCounterLimitSetting
                     blnChangeBw = Me.SetLimitSetting(.BwPrint.IsLimitOn, .BwPrint.Limit, Me.mySettingValueBw, .BwPrint.LimitValue, CInt(objUserInfo.AuthCounter.BwCounter(objColorManage)), myLimitMaxBw, blnAdjust)
                 End If
             End With
-            If (blnChangeTotal Or blnChangeColor Or blnChangeBw) AndAlso .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.UpdateNotApproval Then
-                .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotChange
+            If (blnChangeTotal Or blnChangeColor Or blnChangeBw) AndAlso .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
             End If
         End With
     End Sub
@@ -443,12 +443,12 @@ Public Class CResultCounterLimitSetting
     Public Sub UpdateCounterClearSettingTrack(ByVal objTrackInfo As DataObjectV67.Device.UserAuth.CTrackInfo)
         With objTrackInfo
             If .IsEntry = True Then
-                If .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     Exit Sub
                 End If
                 .IsExecuteCounterClear = True
-                If .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.UpdateNotApproval Then
-                    .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotChange
+                If .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             End If
         End With
@@ -460,12 +460,12 @@ Public Class CResultCounterLimitSetting
     Public Sub UpdateCounterClearSettingUser(ByVal objUserInfo As DataObjectV67.Device.UserAuth.CUserInfo)
         With objUserInfo
             If .IsEntry = True Then
-                If .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     Exit Sub
                 End If
                 .IsExecuteCounterClear = True
-                If .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.UpdateNotApproval Then
-                    .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotChange
+                If .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    .EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             End If
         End With

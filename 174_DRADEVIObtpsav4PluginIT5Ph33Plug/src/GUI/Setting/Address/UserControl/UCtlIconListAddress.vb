@@ -59,9 +59,9 @@ Namespace GUI.Setting.Address.UserControl
             ' state icon whatever their send mode is. objAbbr must not be Nothing, or reading
             ' EditFlag throws.
             Select Case .EditFlag
-                Case EEditFlag.NA
+                Case EEditFlag.Appended
                     nIndex = IMAGE_INDEX_NO_ENTRY
-                Case EEditFlag.Delete
+                Case EEditFlag.Deleted
                     nIndex = IMAGE_INDEX_DELETE
                 Case Else
                     ' Any send mode not listed here falls back to index 0, the no-entry icon.
@@ -110,9 +110,9 @@ Namespace GUI.Setting.Address.UserControl
 
         With objGroupAbbr
             Select Case .EditFlag
-                Case EEditFlag.NA
+                Case EEditFlag.Appended
                     nIndex = IMAGE_INDEX_NO_ENTRY
-                Case EEditFlag.Delete
+                Case EEditFlag.Deleted
                     nIndex = IMAGE_INDEX_DELETE
                 ' Groups always get the scan-group icon (8) here; the group fax icon (7) is never
                 ' returned.
@@ -134,9 +134,9 @@ Namespace GUI.Setting.Address.UserControl
         With objProgramKey
             ' Same precedence as for addresses: NA and Delete are checked before the send mode.
             Select Case .EditFlag
-                Case EEditFlag.NA
+                Case EEditFlag.Appended
                     nIndex = IMAGE_INDEX_NO_ENTRY
-                Case EEditFlag.Delete
+                Case EEditFlag.Deleted
                     nIndex = IMAGE_INDEX_DELETE
                 Case Else
                     Select Case .WhatIsMySendMode

@@ -58,9 +58,9 @@ Public Class UCtlIconListAuth
         Dim intWork As Integer = IMAGE_INDEX_NO_ENTRY
         With objTrackInfo
             Select Case .EditFlag
-                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NoEntry
+                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     intWork = IMAGE_INDEX_NO_ENTRY
-                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
                     intWork = IMAGE_INDEX_DELETE
                 Case Else
                     intWork = IMAGE_INDEX_Track
@@ -74,9 +74,9 @@ Public Class UCtlIconListAuth
         Dim intWork As Integer = IMAGE_INDEX_NO_ENTRY
         With objUserInfo
             Select Case .EditFlag
-                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NoEntry
+                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     intWork = IMAGE_INDEX_NO_ENTRY
-                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
                     intWork = IMAGE_INDEX_DELETE
                 Case Else
                     intWork = IMAGE_INDEX_User
@@ -90,9 +90,9 @@ Public Class UCtlIconListAuth
         Dim intWork As Integer = IMAGE_INDEX_NO_ENTRY
         With objAuthenticationServerInfo
             Select Case .EditFlag
-                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NoEntry
+                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     intWork = IMAGE_INDEX_NO_ENTRY
-                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
                     intWork = IMAGE_INDEX_DELETE
                 Case Else
                     ' Unknown server types fall back to the blank NoEntry icon.
@@ -117,10 +117,10 @@ Public Class UCtlIconListAuth
         Dim intWork As Integer = IMAGE_INDEX_NO_ENTRY
         With objAddressRangeInfo
             Select Case .EditFlag
-                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NoEntry, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.ShowOnlyDelete
+                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EmptyPacketFilterData
                     ' 装置登録の場合、表示専用行のマウスオーバーに表示しないアイコンは空白とする
                     intWork = IMAGE_INDEX_NO_ENTRY
-                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
                     intWork = IMAGE_INDEX_DELETE
                 Case Else
                     intWork = IMAGE_INDEX_PacketFiltering
