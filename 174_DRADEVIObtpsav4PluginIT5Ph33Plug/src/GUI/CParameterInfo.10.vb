@@ -19,11 +19,11 @@ Namespace GUI
                     Return CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
                 Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
-                Case CAuthSetting.EAuthModeSimple.UserBackup
+                Case CAuthSetting.EAuthModeSimple.UserAuth
                     Return CResource.GetResource("AuthModeSimple_UserAuth", "", "")
-                Case CAuthSetting.EAuthModeSimple.UserBackupAndTrackAccount
+                Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-                Case CAuthSetting.EAuthModeSimple.Biometric
+                Case CAuthSetting.EAuthModeSimple.MiddleServer
                     Return ""
                 Case Else
                     Return ""
@@ -100,11 +100,11 @@ Namespace GUI
                     Return False
                 Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return False
-                Case CAuthSetting.EAuthModeSimple.UserBackup
+                Case CAuthSetting.EAuthModeSimple.UserAuth
                     Return True
-                Case CAuthSetting.EAuthModeSimple.UserBackupAndTrackAccount
+                Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
-                Case CAuthSetting.EAuthModeSimple.Biometric
+                Case CAuthSetting.EAuthModeSimple.MiddleServer
                     Return False
                 Case Else
                     Return False
@@ -153,13 +153,13 @@ Namespace GUI
             ' Six modes return True across the two Case branches. ServerUserPrintIDCard is not
             ' among them, unlike in DoAuthLdapServerSetting and DoPrintEasyAuthentication.
             Select Case objAuthSetting.AuthenticateMode
-                Case Is = CAuthSetting.EAuthMode.ServerUser _
-                    , CAuthSetting.EAuthMode.PrintBiometric _
-                    , CAuthSetting.EAuthMode.ServerUserPrintBiometric
+                Case Is = CAuthSetting.EAuthMode.Server _
+                    , CAuthSetting.EAuthMode.ServerTrack _
+                    , CAuthSetting.EAuthMode.ServerTrackWith
                     Return True
-                Case CAuthSetting.EAuthMode.PrintIDCard _
-                    , CAuthSetting.EAuthMode.BHC_A_HA1_Biometric _
-                    , CAuthSetting.EAuthMode.BHC_User1_Biometric
+                Case CAuthSetting.EAuthMode.MiddleServer _
+                    , CAuthSetting.EAuthMode.DeviceServer _
+                    , CAuthSetting.EAuthMode.DeviceServerTrack
                     Return True
                 Case Else
                     Return False
@@ -181,12 +181,12 @@ Namespace GUI
             ' objAuthDeviceSetting is read only for the listed modes, so for any other mode it may
             ' be Nothing without error.
             Select Case objAuthSetting.AuthenticateMode
-                Case Is = CAuthSetting.EAuthMode.ServerUser _
-                    , CAuthSetting.EAuthMode.PrintBiometric _
-                    , CAuthSetting.EAuthMode.ServerUserPrintBiometric _
-                    , CAuthSetting.EAuthMode.BHC_A_HA1_Biometric _
-                    , CAuthSetting.EAuthMode.BHC_User1_Biometric _
-                    , CAuthSetting.EAuthMode.ServerUserPrintIDCard
+                Case Is = CAuthSetting.EAuthMode.Server _
+                    , CAuthSetting.EAuthMode.DeviceServer _
+                    , CAuthSetting.EAuthMode.ServerTrackWith _
+                    , CAuthSetting.EAuthMode.ServerTrack _
+                    , CAuthSetting.EAuthMode.DeviceServerTrackWith _
+                    , CAuthSetting.EAuthMode.DeviceServerTrack
                     '変更履歴のPG-Ph3.3N2に該当するため、処理を見直す。
 
                     If objAuthDeviceSetting.DeviceAuthMethod = "CardAuth" Then
@@ -216,12 +216,12 @@ Namespace GUI
             ' PrintEasyAuthentication is read only for the listed modes. Other modes return False
             ' without touching it.
             Select Case objAuthSetting.AuthenticateMode
-                Case Is = CAuthSetting.EAuthMode.ServerUser _
-                    , CAuthSetting.EAuthMode.PrintBiometric _
-                    , CAuthSetting.EAuthMode.ServerUserPrintBiometric _
-                    , CAuthSetting.EAuthMode.BHC_A_HA1_Biometric _
-                    , CAuthSetting.EAuthMode.BHC_User1_Biometric _
-                    , CAuthSetting.EAuthMode.ServerUserPrintIDCard
+                Case Is = CAuthSetting.EAuthMode.Server _
+                    , CAuthSetting.EAuthMode.DeviceServer _
+                    , CAuthSetting.EAuthMode.ServerTrackWith _
+                    , CAuthSetting.EAuthMode.ServerTrack _
+                    , CAuthSetting.EAuthMode.DeviceServerTrackWith _
+                    , CAuthSetting.EAuthMode.DeviceServerTrack
                     If objAuthSetting.PrintEasyAuthentication.IsEnable = True Then
                         Return True
                     Else
@@ -253,11 +253,11 @@ Namespace GUI
                     Return True
                 Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return True
-                Case CAuthSetting.EAuthModeSimple.UserBackup
+                Case CAuthSetting.EAuthModeSimple.UserAuth
                     Return False
-                Case CAuthSetting.EAuthModeSimple.UserBackupAndTrackAccount
+                Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
-                Case CAuthSetting.EAuthModeSimple.Biometric
+                Case CAuthSetting.EAuthModeSimple.MiddleServer
                     Return False
                 Case Else
                     Return False

@@ -215,16 +215,16 @@ Partial Public Class CParameterInfo
 
                 Select Case .WhatIsMyServerType()
 
-                    Case Device.Common.CEnumDefine.AuthServerType.Type_ActiveDirectory
+                    Case Device.Common.CEnumDefine.AuthServerType.ActiveDirectory
                         Return Me.myServerType(0)
 
-                    Case Device.Common.CEnumDefine.AuthServerType.Type_Ldap
+                    Case Device.Common.CEnumDefine.AuthServerType.Ldap
                         Return Me.myServerType(1)
 
-                    Case Device.Common.CEnumDefine.AuthServerType.Type_NtlmV1
+                    Case Device.Common.CEnumDefine.AuthServerType.Ntlm
                         Return Me.myServerType(2)
 
-                    Case Device.Common.CEnumDefine.AuthServerType.Type_NtlmV2
+                    Case Device.Common.CEnumDefine.AuthServerType.Ntlmv2
                         Return Me.myServerType(3)
 
                     Case Else

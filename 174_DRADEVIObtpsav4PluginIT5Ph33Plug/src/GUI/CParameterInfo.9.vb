@@ -513,7 +513,7 @@ Namespace GUI
         Public Function IsTrackTypePassword(ByVal objDeviceInfo As CDevice) As Boolean
             ' Unlike the IsSupport checks, the authentication checks have no Catch, so a device
             ' without Authentication data throws to the caller.
-            If objDeviceInfo.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.Password Then
+            If objDeviceInfo.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
                 Return True
             Else
                 Return False

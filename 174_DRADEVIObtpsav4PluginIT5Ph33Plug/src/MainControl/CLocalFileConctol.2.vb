@@ -2373,7 +2373,7 @@ Namespace MainControl
                     ' the LoadingOption devices back on after the reset. Moving it earlier, or
                     ' removing it, leaves CardAuthenticationDevice, LoadableDevice and
                     ' BiometricAuthenticationDevice at "Off" for every method.
-                    Case DataObjectV67.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth           '機器認証+IDカード(プリンタ)
+                    Case DataObjectV67.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric           '機器認証+IDカード(プリンタ)
                         '機器認証装置をONにする
                         With DCDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption
                             .BiometricAuthenticationDevice = "On"
@@ -2388,11 +2388,11 @@ Namespace MainControl
                         End With
                     ' These five methods turn on the card reader and exactly five card flags.
                     ' LoadableDevice stays "Off" for them.
-                    Case DataObjectV67.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardAuth,
-                         DataObjectV67.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardTypeFelica,
-                         DataObjectV67.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardTypeFcfGeneral,
-                         DataObjectV67.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardTypeFcfCampus,
-                         DataObjectV67.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardTypeSsfc
+                    Case DataObjectV67.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica,
+                         DataObjectV67.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare,
+                         DataObjectV67.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral,
+                         DataObjectV67.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus,
+                         DataObjectV67.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
 
                         '(3)で設定された認証装置をONにする
                         With DCDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption
@@ -2408,7 +2408,7 @@ Namespace MainControl
                         End With
                     ' FelicaPrivate needs the loadable device as well as the card reader. It
                     ' enables FelicaPrivate and Mifare.
-                    Case DataObjectV67.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardTypeFelicaPrivate 'Mifare+Felica Private
+                    Case DataObjectV67.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate 'Mifare+Felica Private
 
                         With DCDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption
                             .CardAuthenticationDevice = "On"
@@ -2422,7 +2422,7 @@ Namespace MainControl
                     ' HID, HIDiClass, LegicPid and MifarePid all switch on both the card reader
                     ' and the loadable device. Each enables its own card flag, plus Mifare for
                     ' LegicPid and MifarePid.
-                    Case DataObjectV67.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardTypeHID
+                    Case DataObjectV67.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
                         With DCDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption
                             .CardAuthenticationDevice = "On"
                             .LoadableDevice = "On"
@@ -2431,7 +2431,7 @@ Namespace MainControl
                             End With
                         End With
 
-                    Case DataObjectV67.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardTypeHIDiClass     'HIDiClass
+                    Case DataObjectV67.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass     'HIDiClass
                         With DCDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption
                             .CardAuthenticationDevice = "On"
                             .LoadableDevice = "On"
@@ -2440,7 +2440,7 @@ Namespace MainControl
                             End With
                         End With
 
-                    Case DataObjectV67.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardTypeLegicPid      'Legic+Mifare PID
+                    Case DataObjectV67.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid      'Legic+Mifare PID
                         With DCDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption
                             .CardAuthenticationDevice = "On"
                             .LoadableDevice = "On"
@@ -2450,7 +2450,7 @@ Namespace MainControl
                             End With
                         End With
 
-                    Case DataObjectV67.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardTypeMifarePid      'Mifare+Mifare PID
+                    Case DataObjectV67.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid      'Mifare+Mifare PID
                         With DCDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption
                             .CardAuthenticationDevice = "On"
                             .LoadableDevice = "On"

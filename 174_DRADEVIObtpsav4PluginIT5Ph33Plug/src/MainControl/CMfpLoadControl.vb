@@ -204,8 +204,8 @@ Namespace MainControl
                     ' A reload never shows a message. NoError and Cancel stay silent too.
                     If Me.m_Reload = False Then
                         Select Case m_LastError
-                            Case SdkLibV67.ComSequence.CSdkSequence.ESDKLIBERROR.NoError
-                            Case SdkLibV67.ComSequence.CSdkSequence.ESDKLIBERROR.Cancel
+                            Case SdkLibV67.ComSequence.CSdkSequence.ESDKLIBERROR.NO_ERROR
+                            Case SdkLibV67.ComSequence.CSdkSequence.ESDKLIBERROR.USER_CANCEL
                             Case Else
                                 mesbox = New CMessageBox(m_IT5Ph33Plugin.MessageBoxTitle)
                                 ' The inspect-log limit error gets its own message. Every other
@@ -235,7 +235,7 @@ Namespace MainControl
             Me.m_Device = CLocalFileConctol.LoadLocalFile(Me.m_DataFolderPath, Me.m_DeviceManagementInfo, Me.m_IT5Ph33Plugin.CryptoKey)
             If Me.m_Device IsNot Nothing Then
                 Me.m_LoadResult = True
-                Me.m_LastError = v4.SdkLibV67.ComSequence.CSdkSequence.ESDKLIBERROR.NoError
+                Me.m_LastError = v4.SdkLibV67.ComSequence.CSdkSequence.ESDKLIBERROR.NO_ERROR
             End If
         End Sub
 
@@ -285,7 +285,7 @@ Namespace MainControl
                 ChgDecimalpoint(Me.m_Device)
 
                 Try
-                    m_LastError = v4.SdkLibV67.ComSequence.CSdkSequence.ESDKLIBERROR.NoError
+                    m_LastError = v4.SdkLibV67.ComSequence.CSdkSequence.ESDKLIBERROR.NO_ERROR
                     Dim mySDKSeq As SdkLibV67.ComSequence.CDetailInfoLoadSequence = _
                         New SdkLibV67.ComSequence.CDetailInfoLoadSequence(Me.m_LogFolderPath, Me.m_DataFolderPath, Me.m_IT5Ph33Plugin.CryptoKey, Not m_Reload, Not m_Reload, m_Reload)
 
@@ -328,7 +328,7 @@ Namespace MainControl
                 End Try
 
                 Me.m_LoadResult = True
-                Me.m_LastError = v4.SdkLibV67.ComSequence.CSdkSequence.ESDKLIBERROR.NoError
+                Me.m_LastError = v4.SdkLibV67.ComSequence.CSdkSequence.ESDKLIBERROR.NO_ERROR
             Else
                 Me.m_LoadResult = False
             End If

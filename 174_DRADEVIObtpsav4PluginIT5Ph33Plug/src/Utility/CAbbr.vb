@@ -52,7 +52,7 @@ Public Class CAbbr
         ' Boolean.TrueString.
         Select Case objAbbr.WhatIsMySendMode
             Case CEnumDefine.SendModeType.Fax 'Is Not Support Smime
-            Case CEnumDefine.SendModeType.LocalBox
+            Case CEnumDefine.SendModeType.Box
                 '=====2011/11/15 Bug #21759   Start=====
                 If strUseBoxID <> "" Then
                     '=====2011/11/15 Bug #21759   End=====
@@ -479,7 +479,7 @@ Public Class CAbbr
         Next
 
         ' BugFix #2457 2010/08/27 Begin
-        If objMyDeviceInfo.WhatIsMyMarketArea <> CEnumDefine.MarketAreaType.Unknown Then
+        If objMyDeviceInfo.WhatIsMyMarketArea <> CEnumDefine.MarketAreaType.Japan Then
             ConvertItemData(objAbbrCollection)
         End If
         ' BugFix #2457 2010/08/27 End
@@ -526,7 +526,7 @@ Public Class CAbbr
         For Each objGroupAbbr As DataObjectV67.Device.Address.CGroupAbbr In objGroupAbbrCollection
             With objGroupAbbr
                 If .IsEntry Or .IsError Then
-                    If EditSendModeType <> CEnumDefine.SendGroupType.Box Then
+                    If EditSendModeType <> CEnumDefine.SendGroupType.DoNotCare Then
                         If .WhatIsMySendGroup <> EditSendModeType Then
                             intDeleteIndex = -1
                             intAbbrCount = .AbbrNoList.Count
@@ -566,7 +566,7 @@ Public Class CAbbr
         For Each objProgramKey As DataObjectV67.Device.Address.CProgramKey In objProgramKeyCollection
             With objProgramKey
                 If .IsEntry Or .IsError Then
-                    If EditSendModeType <> CEnumDefine.SendGroupType.Box Then
+                    If EditSendModeType <> CEnumDefine.SendGroupType.DoNotCare Then
                         If .WhatIsMySendGroup <> EditSendModeType Then
                             If .WhatIsMySendMode = CEnumDefine.SendModeType.Abbr Then
                                 If CInt(.SendConfiguration.AddressInfo.AbbrNo) = CInt(objEditAbbr.AbbrNo) Then

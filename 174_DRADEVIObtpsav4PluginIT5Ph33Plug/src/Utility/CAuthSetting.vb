@@ -110,7 +110,7 @@ Namespace Utility
         '-----------------------------------------------------------------------
         Public Shared Function IsUserAuthAndTrack(ByVal objAuthSetting As DataObjectV67.Device.UserAuth.CAuthSetting) As Boolean
 
-            If objAuthSetting.SimpleAuthenticateMode() = DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.AuthAndTrack Then
+            If objAuthSetting.SimpleAuthenticateMode() = DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 Return True
             End If
 
@@ -413,7 +413,7 @@ Namespace Utility
             Catch ex As Exception
                 Return
             End Try
-            If oAuthSetting.SimpleAuthenticateMode = DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.AuthAndTrack Then
+            If oAuthSetting.SimpleAuthenticateMode = DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 ' VB "/" divides as Double, and Convert.ToInt32 rounds a tie to the even integer,
                 ' so the added 0.05 pushes exact halves upward. For example 25 gives 2.55 and then
                 ' 3, where plain rounding of 2.5 would give 2. 1000 gives 100 and 4 gives 0.45,
@@ -453,10 +453,10 @@ Namespace Utility
             ' and Disable always ends at the full MaxEntry. Every other mode keeps the value
             ' computed above.
             Select Case oAuthSetting.SimpleAuthenticateMode
-                Case DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAndServer, _
-                     DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAndServerAndTrack
+                Case DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount, _
+                     DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                     oAuthSetting.AuthMode.AssignedAuthUser = "0"
-                Case DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.Disable
+                Case DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     oAuthSetting.AuthMode.AssignedAuthUser = objAuthentication.AuthCapability.MaxEntry
                 Case Else
             End Select

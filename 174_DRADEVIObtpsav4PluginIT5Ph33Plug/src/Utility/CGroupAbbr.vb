@@ -248,7 +248,7 @@ END_IsFoundLinkAbbrData:
                 ' Group numbers are compared as integers.
                 If (.IsEntry = True Or .IsError = True) AndAlso _
                    .WhatIsMySendGroup <> objEditGroupAbbr.WhatIsMySendGroup AndAlso _
-                   .WhatIsMySendMode = DataObjectV67.Device.Common.CEnumDefine.SendModeType.ModeAddressBook AndAlso _
+                   .WhatIsMySendMode = DataObjectV67.Device.Common.CEnumDefine.SendModeType.GroupAbbr AndAlso _
                    CInt(.SendConfiguration.AddressInfo.GroupAbbrNo) = CInt(objEditGroupAbbr.GroupAbbrNo) Then
                     CProgramKey.DeleteProgramKey(objProgramKey)
                 End If

@@ -65,7 +65,7 @@ Public Class CProgramKey
         If blnDoSendTypeNoneCheck = True Then
             ' A gray-scale target model needs the scan setting enabled, or the key is rejected at
             ' once.
-            If objProgramKey.WhatIsMyTargetModel = CEnumDefine.TargetModelType.GrayScale Then
+            If objProgramKey.WhatIsMyTargetModel = CEnumDefine.TargetModelType.Monochrome Then
                 '機種が Gray の 場合
                 If objProgramKey.IsEnableScanSetting = False Then
                     Validater.ErrorItem_ABBR = ABBR.SendConfiguration_AddressInfo_SendMode
@@ -428,9 +428,9 @@ Public Class CProgramKey
                         ' GrayScale, Tiff for BinaryScale, and nothing for any other model.
                         Case CEnumDefine.SendModeType.IPAddressFax, CEnumDefine.SendModeType.SipFax
                             Select Case objProgramKey.WhatIsMyTargetModel
-                                Case CEnumDefine.TargetModelType.GrayScale
+                                Case CEnumDefine.TargetModelType.Monochrome
                                     .Add(New CComboBoxListItem("Pdf", CResource.GetResource("ScanFaxType_Pdf", "", "")))
-                                Case CEnumDefine.TargetModelType.BinaryScale
+                                Case CEnumDefine.TargetModelType.Color
                                     .Add(New CComboBoxListItem("Tiff", CResource.GetResource("FaxIfaxType_Tiff", "", "")))
                             End Select
                         Case CEnumDefine.SendModeType.Ifax
@@ -1304,17 +1304,17 @@ Public Class CProgramKey
             ' At most one Fls size is added, chosen by the device's FoolsCap type. None and any
             ' other type add nothing.
             Select Case objDeviceInfo.WhatIsMyFoolsCap
-                Case CEnumDefine.FoolsCapType.Type1
+                Case CEnumDefine.FoolsCapType.Fls1
                     .Add(New CComboBoxListItem("Fls1", CResource.GetResource("SizeCode_Fls1", "", "")))
-                Case CEnumDefine.FoolsCapType.Type2
+                Case CEnumDefine.FoolsCapType.Fls2
                     .Add(New CComboBoxListItem("Fls2", CResource.GetResource("SizeCode_Fls2", "", "")))
-                Case CEnumDefine.FoolsCapType.Type3
+                Case CEnumDefine.FoolsCapType.Fls3
                     .Add(New CComboBoxListItem("Fls3", CResource.GetResource("SizeCode_Fls3", "", "")))
-                Case CEnumDefine.FoolsCapType.Type4
+                Case CEnumDefine.FoolsCapType.Fls4
                     .Add(New CComboBoxListItem("Fls4", CResource.GetResource("SizeCode_Fls4", "", "")))
-                Case CEnumDefine.FoolsCapType.Type5
+                Case CEnumDefine.FoolsCapType.Fls5
                     .Add(New CComboBoxListItem("Fls5", CResource.GetResource("SizeCode_Fls5", "", "")))
-                Case CEnumDefine.FoolsCapType.Type6
+                Case CEnumDefine.FoolsCapType.Fls6
                     .Add(New CComboBoxListItem("Fls6", CResource.GetResource("SizeCode_Fls6", "", "")))
                 Case CEnumDefine.FoolsCapType.None
                 Case Else
@@ -1358,15 +1358,15 @@ Public Class CProgramKey
             .Add(New CComboBoxListItem("16K_3", CResource.GetResource("SizeCode_16K_3", "", "")))
 
             Select Case objDeviceInfo.WhatIsMyFoolsCap
-                Case CEnumDefine.FoolsCapType.Type1
+                Case CEnumDefine.FoolsCapType.Fls1
                     .Add(New CComboBoxListItem("Fls1", CResource.GetResource("SizeCode_Fls1", "", "")))
-                Case CEnumDefine.FoolsCapType.Type2
+                Case CEnumDefine.FoolsCapType.Fls2
                     .Add(New CComboBoxListItem("Fls2", CResource.GetResource("SizeCode_Fls2", "", "")))
-                Case CEnumDefine.FoolsCapType.Type3
+                Case CEnumDefine.FoolsCapType.Fls3
                     .Add(New CComboBoxListItem("Fls3", CResource.GetResource("SizeCode_Fls3", "", "")))
-                Case CEnumDefine.FoolsCapType.Type5
+                Case CEnumDefine.FoolsCapType.Fls5
                     .Add(New CComboBoxListItem("Fls5", CResource.GetResource("SizeCode_Fls5", "", "")))
-                Case CEnumDefine.FoolsCapType.Type6
+                Case CEnumDefine.FoolsCapType.Fls6
                     .Add(New CComboBoxListItem("Fls6", CResource.GetResource("SizeCode_Fls6", "", "")))
                 Case CEnumDefine.FoolsCapType.None
                 Case Else
@@ -1544,7 +1544,7 @@ Public Class CProgramKey
             Select Case objProgramKey.WhatIsMySendMode
                 Case CEnumDefine.SendModeType.IPAddressFax, CEnumDefine.SendModeType.SipFax
                     Select Case objProgramKey.WhatIsMyTargetModel
-                        Case CEnumDefine.TargetModelType.GrayScale
+                        Case CEnumDefine.TargetModelType.Monochrome
                             .ScanConfiguration.FileFormat = "Pdf"
                         Case Else
                             .ScanConfiguration.FileFormat = "Pdf"

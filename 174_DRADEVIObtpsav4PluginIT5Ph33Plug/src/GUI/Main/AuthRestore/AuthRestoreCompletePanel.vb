@@ -59,13 +59,13 @@ Public Class AuthRestoreCompletePanel
             Me.btnLog_Acs.Visible = False
         ElseIf Not m_AuthRestoreSetting.EndWithSuccess Then
 
-            ' Device-busy errors hide the log button; every other failure shows it.
+            ' Conflict errors hide the log button; every other failure shows it.
             Select Case m_AuthRestoreSetting.LastErrorInfo
-                Case DRADEVIO.bt.psa.v4.SdkLibV67.ComSequence.CSdkSequence.ESDKLIBERROR.ESDKLIBERROR_SNMP_DEVICE_BUSY, _
-                DRADEVIO.bt.psa.v4.SdkLibV67.ComSequence.CSdkSequence.ESDKLIBERROR.ESDKLIBERROR_SNMP_DEVICE_STATUS_BUSY, _
-                DRADEVIO.bt.psa.v4.SdkLibV67.ComSequence.CSdkSequence.ESDKLIBERROR.ESDKLIBERROR_SNMP_GET_VOLUMELIST_ERROR_DEVICE_BUSY, _
-                DRADEVIO.bt.psa.v4.SdkLibV67.ComSequence.CSdkSequence.ESDKLIBERROR.ESDKLIBERROR_SNMP_DEVICE_BUSY_COPYRUNNING, _
-                DRADEVIO.bt.psa.v4.SdkLibV67.ComSequence.CSdkSequence.ESDKLIBERROR.ESDKLIBERROR_SNMP_SUB_DEVICE_BUSY
+                Case DRADEVIO.bt.psa.v4.SdkLibV67.ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHDATA, _
+                DRADEVIO.bt.psa.v4.SdkLibV67.ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHSERVER, _
+                DRADEVIO.bt.psa.v4.SdkLibV67.ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE, _
+                DRADEVIO.bt.psa.v4.SdkLibV67.ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_SECURITY_MODE, _
+                DRADEVIO.bt.psa.v4.SdkLibV67.ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_MARKETAREA
                     Me.btnLog_Acs.Visible = False
 
                 Case Else

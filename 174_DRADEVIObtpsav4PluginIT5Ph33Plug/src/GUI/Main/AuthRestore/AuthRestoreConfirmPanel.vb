@@ -66,7 +66,7 @@ Public Class AuthRestoreConfirmPanel
                 Return True
             Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True
-            Case CAuthSetting.EAuthModeSimple.IcCardAuth
+            Case CAuthSetting.EAuthModeSimple.MiddleServer
                 Return False
             Case Else
                 Return False
@@ -89,7 +89,7 @@ Public Class AuthRestoreConfirmPanel
                 Return False
             Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True
-            Case CAuthSetting.EAuthModeSimple.IcCardAuth
+            Case CAuthSetting.EAuthModeSimple.MiddleServer
                 Return False
             Case Else
                 Return False

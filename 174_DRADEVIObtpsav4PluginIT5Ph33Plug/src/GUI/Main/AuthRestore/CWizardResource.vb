@@ -24,12 +24,12 @@ Public Class CWizardResource
                 Return Library.CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
             Case Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                 Return Library.CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
-            Case Device.UserAuth.CAuthSetting.EAuthModeSimple.User
+            Case Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                 Return Library.CResource.GetResource("AuthModeSimple_UserAuth", "", "")
             Case Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
             ' IC2Card gets no text, the same as an unlisted mode, so the wizard shows it as blank.
-            Case Device.UserAuth.CAuthSetting.EAuthModeSimple.IC2Card
+            Case Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
                 Return ""
             Case Else
                 Return ""

@@ -76,7 +76,7 @@ Public Class FFaxOptionSetting
         End If
 
         ' Any value other than FaxColor shows as monochrome.
-        If myDeviceType = CEnumDefine.TargetModelType.FaxColor Then
+        If myDeviceType = CEnumDefine.TargetModelType.Color Then
             rdoDeviceTypeColor_Acs.Checked = True
         Else
             rdoDeviceTypeMono_Acs.Checked = True
@@ -127,14 +127,14 @@ Public Class FFaxOptionSetting
         If rdoFax_Acs.Checked Then
             mySendMode = CEnumDefine.SendModeType.Fax
         Else
-            mySendMode = CEnumDefine.SendModeType.FaxSip
+            mySendMode = CEnumDefine.SendModeType.SipFax
         End If
 
         'デバイスタイプの設定
         If rdoDeviceTypeColor_Acs.Checked Then
-            myDeviceType = CEnumDefine.TargetModelType.FaxColor
+            myDeviceType = CEnumDefine.TargetModelType.Color
         Else
-            myDeviceType = CEnumDefine.TargetModelType.Mono
+            myDeviceType = CEnumDefine.TargetModelType.Monochrome
         End If
 
     End Sub

@@ -217,7 +217,7 @@ Namespace GUI.Main.FileIO
                 End If
                 ' External authentication or a middle server in the backup cannot be restored here
                 ' and is reported as an option conflict.
-                If _CurrentDeviceImport.DeviceDataB02.Authentication.AuthSetting.AuthenticateMode = v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthMode.EXTERNAL OrElse _
+                If _CurrentDeviceImport.DeviceDataB02.Authentication.AuthSetting.AuthenticateMode = v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthMode.MiddleServer OrElse _
                     _CurrentDeviceImport.DeviceDataB02.Authentication.AuthSetting.AuthMode.IsMiddleServerUse = True Then
                     _Ret = False
                     Me.bOptionConflict = True

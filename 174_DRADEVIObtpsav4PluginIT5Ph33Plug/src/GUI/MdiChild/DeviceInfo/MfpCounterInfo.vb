@@ -230,8 +230,8 @@ Public Class MfpCounterInfo
                     ' Message_Counter_TotalCounter_Total and
                     ' Message_Counter_TotalCounter_TotalLarge labels in place of their per-type
                     ' copy labels. Every other member uses its own key on all devices.
-                    If nEnum = v4.DataObjectV67.Device.AdminInfo.Counter.CCopyCounterInfoList.ETotalCopyCounterType.tccTotal Or nEnum = v4.DataObjectV67.Device.AdminInfo.Counter.CCopyCounterInfoList.ETotalCopyCounterType.tccTotalLarge Then
-                        If nEnum = v4.DataObjectV67.Device.AdminInfo.Counter.CCopyCounterInfoList.ETotalCopyCounterType.tccTotal Then
+                    If nEnum = v4.DataObjectV67.Device.AdminInfo.Counter.CCopyCounterInfoList.ETotalCopyCounterType.BwTotal Or nEnum = v4.DataObjectV67.Device.AdminInfo.Counter.CCopyCounterInfoList.ETotalCopyCounterType.BwLarge Then
+                        If nEnum = v4.DataObjectV67.Device.AdminInfo.Counter.CCopyCounterInfoList.ETotalCopyCounterType.BwTotal Then
                             lvitem.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_Total", "", ""))
                         Else
                             lvitem.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_TotalLarge", "", ""))
@@ -282,8 +282,8 @@ Public Class MfpCounterInfo
                     ' This is the same monochrome handling as in the copy loop: pctTotal and
                     ' pctTotalLarge get the shared total labels.
                     If blnIsMonoMachine = True Then
-                        If nEnumPrint = v4.DataObjectV67.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterType.pctTotal Or nEnumPrint = v4.DataObjectV67.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterType.pctTotalLarge Then
-                            If nEnumPrint = v4.DataObjectV67.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterType.pctTotal Then
+                        If nEnumPrint = v4.DataObjectV67.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterType.BwTotal Or nEnumPrint = v4.DataObjectV67.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterType.BwLarge Then
+                            If nEnumPrint = v4.DataObjectV67.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterType.BwTotal Then
                                 lvitem.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_Total", "", ""))
                             Else
                                 lvitem.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_TotalLarge", "", ""))
@@ -316,8 +316,8 @@ Public Class MfpCounterInfo
                     strPrintCounterName = String.Empty
 
                     If blnIsMonoMachine = True Then
-                        If nEnumPrintA4 = v4.DataObjectV67.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterTypeA4.pctTotal Or nEnumPrintA4 = v4.DataObjectV67.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterTypeA4.pctTotalLarge Then
-                            If nEnumPrintA4 = v4.DataObjectV67.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterTypeA4.pctTotal Then
+                        If nEnumPrintA4 = v4.DataObjectV67.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterTypeA4.BwTotal Or nEnumPrintA4 = v4.DataObjectV67.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterTypeA4.BwLarge Then
+                            If nEnumPrintA4 = v4.DataObjectV67.Device.AdminInfo.Counter.CPrintCounterInfoList.ETotalPrintCounterTypeA4.BwTotal Then
                                 lvitem.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_Total", "", ""))
                             Else
                                 lvitem.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_TotalLarge", "", ""))
@@ -359,8 +359,8 @@ Public Class MfpCounterInfo
                 strScanFaxCounterName = String.Empty
 
                 If blnIsMonoMachine = True Then
-                    If nEnumScanFaxCounter = v4.DataObjectV67.Device.AdminInfo.Counter.CScanFaxCounterInfoList.ETotalScanFaxCounterType.sfctTotal Or nEnumScanFaxCounter = v4.DataObjectV67.Device.AdminInfo.Counter.CScanFaxCounterInfoList.ETotalScanFaxCounterType.sfctTotalLarge Then
-                        If nEnumScanFaxCounter = v4.DataObjectV67.Device.AdminInfo.Counter.CScanFaxCounterInfoList.ETotalScanFaxCounterType.sfctTotal Then
+                    If nEnumScanFaxCounter = v4.DataObjectV67.Device.AdminInfo.Counter.CScanFaxCounterInfoList.ETotalScanFaxCounterType.DocumentReadTotal Or nEnumScanFaxCounter = v4.DataObjectV67.Device.AdminInfo.Counter.CScanFaxCounterInfoList.ETotalScanFaxCounterType.DocumentReadLarge Then
+                        If nEnumScanFaxCounter = v4.DataObjectV67.Device.AdminInfo.Counter.CScanFaxCounterInfoList.ETotalScanFaxCounterType.DocumentReadTotal Then
                             lvitem.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_Total", "", ""))
                         Else
                             lvitem.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_TotalLarge", "", ""))
@@ -394,7 +394,7 @@ Public Class MfpCounterInfo
         lvitem = lstCounter.Items.Add(strPrnter)
         lvitem.SubItems.Add(strPaperSheetBlackCounteName)
         lvitem.SubItems.Add(strTotalPrintUnit)
-        lvitem.SubItems.Add((PaperSheetBlackInfoList.GetByType(v4.DataObjectV67.Device.AdminInfo.Counter.CPaperSheetInfoList.EPaperSheetType.pstTotal)).ToString)
+        lvitem.SubItems.Add((PaperSheetBlackInfoList.GetByType(v4.DataObjectV67.Device.AdminInfo.Counter.CPaperSheetInfoList.EPaperSheetType.PrintPageTotal)).ToString)
 
         ' Monochrome devices show only the black sheet total. The full-colour and two-colour
         ' totals, and their per-size sections below, are left out.
@@ -402,12 +402,12 @@ Public Class MfpCounterInfo
             lvitem = lstCounter.Items.Add("")
             lvitem.SubItems.Add(strPaperSheetFullColorCounterName)
             lvitem.SubItems.Add(strTotalPrintUnit)
-            lvitem.SubItems.Add(PaperSheetFullColorInfoList.GetByType(v4.DataObjectV67.Device.AdminInfo.Counter.CPaperSheetInfoList.EPaperSheetType.pstTotal).ToString)
+            lvitem.SubItems.Add(PaperSheetFullColorInfoList.GetByType(v4.DataObjectV67.Device.AdminInfo.Counter.CPaperSheetInfoList.EPaperSheetType.PrintPageTotal).ToString)
 
             lvitem = lstCounter.Items.Add("")
             lvitem.SubItems.Add(strPaperSheetDoubleCounterColorName)
             lvitem.SubItems.Add(strTotalPrintUnit)
-            lvitem.SubItems.Add(PaperSheetDoubleColorInfoList.GetByType(v4.DataObjectV67.Device.AdminInfo.Counter.CPaperSheetInfoList.EPaperSheetType.pstTotal).ToString)
+            lvitem.SubItems.Add(PaperSheetDoubleColorInfoList.GetByType(v4.DataObjectV67.Device.AdminInfo.Counter.CPaperSheetInfoList.EPaperSheetType.PrintPageTotal).ToString)
         End If
 
         'PaperSheetBlackCounter

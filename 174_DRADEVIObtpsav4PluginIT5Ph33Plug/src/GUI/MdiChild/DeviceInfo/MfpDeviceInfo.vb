@@ -67,21 +67,21 @@ Public Class MfpDeviceInfo
     ''' </summary>
     Private Function getIconIndex(ByVal currentStatus As CPrinterStatus.EDevicePrinterStatus) As Integer
         Select Case currentStatus
-            Case CPrinterStatus.EDevicePrinterStatus.OUT_OF_ODR
+            Case CPrinterStatus.EDevicePrinterStatus.Attention
                 Return 0
-            Case CPrinterStatus.EDevicePrinterStatus.IMPORTANT
+            Case CPrinterStatus.EDevicePrinterStatus.Caution
                 Return 0
-            Case CPrinterStatus.EDevicePrinterStatus.ERROR
+            Case CPrinterStatus.EDevicePrinterStatus.Error1
                 Return 2
-            Case CPrinterStatus.EDevicePrinterStatus.ERR_STOP
+            Case CPrinterStatus.EDevicePrinterStatus.Error2
                 Return 2
-            Case CPrinterStatus.EDevicePrinterStatus.ERR_DOWN
+            Case CPrinterStatus.EDevicePrinterStatus.Fatal
                 Return 2
-            Case CPrinterStatus.EDevicePrinterStatus.CONDITIONAL
+            Case CPrinterStatus.EDevicePrinterStatus.NotReady
                 Return 0
-            Case CPrinterStatus.EDevicePrinterStatus.WARNING
+            Case CPrinterStatus.EDevicePrinterStatus.Ready
                 Return 1
-            Case CPrinterStatus.EDevicePrinterStatus.POWEROFF_OR_NOT_ACCESS
+            Case CPrinterStatus.EDevicePrinterStatus.Unknown
                 Return 0
             Case Else
                 Return 0

@@ -78,19 +78,19 @@ Namespace GUI.Setting.Address.UserControl
                             nIndex = IMAGE_INDEX_Box
                         Case SendModeType.Ifax
                             nIndex = IMAGE_INDEX_Ifax
-                        Case SendModeType.Invalid
+                        Case SendModeType.NotRegistered
                             nIndex = IMAGE_INDEX_NO_ENTRY
-                        Case SendModeType.WEB_DAV
+                        Case SendModeType.None
                             ' 開発中
                             nIndex = IMAGE_INDEX_NO_ENTRY
-                        Case SendModeType.SIP
+                        Case SendModeType.SipFax
                             nIndex = IMAGE_INDEX_AbbrSipFax
                             '改修内容:Address type “IP address fax”追加
-                        Case SendModeType.IP_ADDRESS_FAX
+                        Case SendModeType.IPAddressFax
                             nIndex = IMAGE_INDEX_AbbrIPAddressFax
                             '20151105 ADD START
                             'Icon追加
-                        Case SendModeType.WEBDAV
+                        Case SendModeType.WebDav
                             ' WEBDAV is the only WebDAV send mode here with its own address icon
                             ' (20).
                             nIndex = IMAGE_INDEX_AbbrWebDav
