@@ -127,11 +127,11 @@ Namespace GUI
                     Return False
                 Case CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                     Return False
-                Case CAuthSetting.EAuthModeSimple_MideVan.User_Biometric, CAuthSetting.EAuthModeSimple_MideVan.User, CAuthSetting.EAuthModeSimple_MideVan.User_IDCard, CAuthSetting.EAuthModeSimple_MideVan.User_ProgramKey
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuth, CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer, CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer, CAuthSetting.EAuthModeSimple_MideVan.Server
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.User_Track_Biometric, CAuthSetting.EAuthModeSimple_MideVan.User_Track, CAuthSetting.EAuthModeSimple_MideVan.User_Track_IDCard, CAuthSetting.EAuthModeSimple_MideVan.User_Track_Title
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer, CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer, CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.Bicometric____V_____
+                Case CAuthSetting.EAuthModeSimple_MideVan.ErrorMode
                     Return False
                 Case Else
                     Return False
@@ -285,17 +285,17 @@ Namespace GUI
                     Return True
                 Case CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.User_Biometric
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuth
                     Return False
-                Case CAuthSetting.EAuthModeSimple_MideVan.User_Track_Biometric
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.User_Track_Title
+                Case CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.User_Track_IDCard
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.User_Track
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.Bicometric____V_____
+                Case CAuthSetting.EAuthModeSimple_MideVan.ErrorMode
                     Return False
                 Case Else
                     Return False
@@ -369,25 +369,25 @@ Namespace GUI
                     Return True
                 Case CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.Other
+                Case CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.User_Biometric
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuth
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.User_Track_Biometric
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.User_IDCard
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.User_Track_IDCard
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.User
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.User_Track
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.User_ProgramKey
+                Case CAuthSetting.EAuthModeSimple_MideVan.Server
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.User_Track_Title
+                Case CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.Bicometric____V_____
+                Case CAuthSetting.EAuthModeSimple_MideVan.ErrorMode
                     Return False
                 Case Else
                     ' For an unlisted mode the decision moves to AuthType. Only the exact strings

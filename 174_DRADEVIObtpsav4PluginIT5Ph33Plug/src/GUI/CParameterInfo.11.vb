@@ -148,17 +148,17 @@ Partial Public Class CParameterInfo
 
                 Select Case .WhatIsMyServerType()
 
-                    Case Device.Common.CEnumDefine.AuthServerType.Type_ActiveDirectory
+                    Case Device.Common.CEnumDefine.AuthServerType.ActiveDirectory
                         Return .ActiveDirectoryInfo.ActiveDirectoryDomain
 
 
-                    Case Device.Common.CEnumDefine.AuthServerType.Type_Ldap
+                    Case Device.Common.CEnumDefine.AuthServerType.Ldap
                         Return .LdapServerInfo.ServerAddress
 
-                    Case Device.Common.CEnumDefine.AuthServerType.Type_NtlmV1
+                    Case Device.Common.CEnumDefine.AuthServerType.Ntlm
                         Return .NtlmInfo.NtlmDomain
 
-                    Case Device.Common.CEnumDefine.AuthServerType.Type_NtlmV2
+                    Case Device.Common.CEnumDefine.AuthServerType.Ntlmv2
                         Return .NtlmInfo.NtlmDomain
 
                     Case Else

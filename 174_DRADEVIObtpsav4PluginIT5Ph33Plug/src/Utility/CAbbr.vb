@@ -391,7 +391,7 @@ Public Class CAbbr
                 Select Case objOriginalAbbr.WhatIsMySendMode
                     ' A LocalBox entry is pasted only when the source and target devices have the
                     ' same MAC address, because the box belongs to that device.
-                    Case CEnumDefine.SendModeType.LocalBox
+                    Case CEnumDefine.SendModeType.Box
                         ' Bug 8948,Copy Box The Source and Target is the same else can not copy
                         If objMyDeviceManagementInfo.MacAddress = objClipDeviceManagementInfo.MacAddress Then
                             ' BugFix #1960 2010/04/10 Begin
@@ -438,9 +438,9 @@ Public Class CAbbr
                         If objParameterInfo.IsSupportIfax(objMyDeviceInfo) Then
                             objNewAbbr = objOriginalAbbr.Copy()
                         End If
-                    ' Box entries are never pasted. Any mode not listed in this Select is also
+                    ' Universal-send entries are never pasted. Any mode not listed in this Select is also
                     ' skipped, because objNewAbbr stays Nothing.
-                    Case CEnumDefine.SendModeType.Box
+                    Case CEnumDefine.SendModeType.UniversalSend
                     Case CEnumDefine.SendModeType.SipFax
                         If objParameterInfo.IsSupportSipFax(objMyDeviceInfo) Then
                             objNewAbbr = objOriginalAbbr.Copy()
@@ -591,13 +591,13 @@ Public Class CAbbr
     Private Shared Function GetSendGroupType(ByVal strSendMode As String) As CEnumDefine.SendGroupType
         Select Case strSendMode
             Case "Email"
-                Return CEnumDefine.SendGroupType.Box
+                Return CEnumDefine.SendGroupType.Scan
             Case "Ftp", "Smb"
-                Return CEnumDefine.SendGroupType.EFS
+                Return CEnumDefine.SendGroupType.Scan
             Case "Fax"
                 Return CEnumDefine.SendGroupType.Fax
             Case "Box", "Ifax", "Abbr", "GroupAbbr", "UniversalSend", "None", ""
-                Return CEnumDefine.SendGroupType.Box
+                Return CEnumDefine.SendGroupType.Scan
             Case "SipFax"
             Case "IPAddressFax"
         End Select
@@ -628,6 +628,34 @@ Public Class CAbbr
     ''' slots 3 and 5 flagged Delete, and 3 sources, the sources go to 3 and 5, the third is
     ''' dropped, and 2 is returned.
     ''' </summary>
+    ''' <summary>
+    ''' Adds an old device's speed dials (v2 data, as DeviceImportLib reads them) into the free
+    ''' numbers from intEditStartRow on, converted to V6.7 and checked; returns how many were added.
+    ''' </summary>
+    Public Shared Function AddressAbbr(ByVal objFromData As v2.DataObject.Device.Address.CAbbrCollection, ByVal objToData As CAbbrCollection, ByVal intEditStartRow As Integer, ByVal IsPrefixSuffix As Boolean) As Integer
+        Dim intToStartRow As Integer = intEditStartRow
+        Dim intCount As Integer = 0
+        Dim strErrorResource As String = ""
+
+        For intFromCount As Integer = 0 To objFromData.Count - 1
+            For intToCount As Integer = intToStartRow To objToData.Count - 1
+                If objToData.Item(intToCount).EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
+                    objFromData.Item(intFromCount).AbbrNo = objToData.Item(intToCount).AbbrNo
+                    objToData.Item(intToCount) = DataConvertV67.UnityToUnity.V20toV67.Address.CAbbr.ConvertItem(objFromData.Item(intFromCount), Nothing)
+                    objToData.Item(intToCount).EditFlag = CEnumDefine.EEditFlag.Appended
+                    If Not Validator(objToData.Item(intToCount), strErrorResource, Boolean.TrueString, Now.ToString, IsPrefixSuffix) Then
+                        objToData.Item(intToCount).EditFlag = CEnumDefine.EEditFlag.OnError
+                    End If
+                    intToStartRow = intToCount + 1
+                    intCount += 1
+                    Exit For
+                End If
+            Next
+        Next
+
+        Return intCount
+    End Function
+
     Public Shared Function AddressAbbr(ByVal objFromData As CAbbrCollection, ByVal objToData As CAbbrCollection, ByVal intEditStartRow As Integer, ByVal IsPrefixSuffix As Boolean, ByVal objSupportFunction As CSupportFunction, ByVal objMultiLinesLineSetting As CMultiLinesLineSetting) As Integer
         Dim intSelectedIndex As Integer = intEditStartRow
         Dim intAddException As Integer = 0

@@ -1034,9 +1034,9 @@ Public Class CProgramKey
             If myDeviceInfo.IsA4Device = False Then
                 .Add(New CComboBoxListItem("ZFold", CResource.GetResource("SpacialOrigin_Zfold", "", "")))
             End If
-            ' LongOrigin is left out only for Fax keys on Mosel_G1 and Mosel_G2.
+            ' LongOrigin is left out only for Fax keys on S0_Solution_With_No_Hdd and P0_Performance_With_No_Hdd.
             If objProgramKey.WhatIsMySendMode = CEnumDefine.SendModeType.Fax Then
-                If myModelType = CDevice.DeviceModelType.Mosel_G2 OrElse myModelType = CDevice.DeviceModelType.Mosel_G1 Then
+                If myModelType = CDevice.DeviceModelType.P0_Performance_With_No_Hdd OrElse myModelType = CDevice.DeviceModelType.S0_Solution_With_No_Hdd Then
                     'nop
                 Else
                     .Add(New CComboBoxListItem("LongOrigin", CResource.GetResource("SpacialOrigin_LongOrigin", "", "")))
@@ -1063,12 +1063,12 @@ Public Class CProgramKey
 
             If MyFileFormat.Equals("CompactPdf") Then
                 ' The first = assigns and the rest compare, so AppoptionAll is True only for
-                ' Mosel_G1 or Mosel_G2. Or evaluates both comparisons, which changes nothing here.
-                AppoptionAll = myModelType = CDevice.DeviceModelType.Mosel_G1 Or myModelType = CDevice.DeviceModelType.Mosel_G2
+                ' S0_Solution_With_No_Hdd or P0_Performance_With_No_Hdd. Or evaluates both comparisons, which changes nothing here.
+                AppoptionAll = myModelType = CDevice.DeviceModelType.S0_Solution_With_No_Hdd Or myModelType = CDevice.DeviceModelType.P0_Performance_With_No_Hdd
                 AppoptionCompact = myDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SupportFunction.AppOption.IsFileTypeNoLicence
                 ' Not binds tighter than And, so this reads (Not AppoptionAll) And
                 ' AppoptionCompact. CompactPdf gets 400 and 600 dpi only on models other than
-                ' Mosel_G1 and Mosel_G2 that also report IsFileTypeNoLicence.
+                ' S0_Solution_With_No_Hdd and P0_Performance_With_No_Hdd that also report IsFileTypeNoLicence.
                 If Not AppoptionAll And AppoptionCompact Then
                     .Add(New CComboBoxListItem("Dpi400x400", CResource.GetResource("ScanType_Dpi_400_400_Mosel", "", "")))
                     .Add(New CComboBoxListItem("Dpi600x600", CResource.GetResource("ScanType_Dpi_600_600_Mosel", "", "")))
@@ -1110,9 +1110,9 @@ Public Class CProgramKey
             .Add(New CComboBoxListItem("Dpi300x300", CResource.GetResource("ScanType_Dpi_300_300_Mosel", "", "")))
 
             If myFileFormat.Equals("CompactPdf") Then
-                ' AppoptionAll is True only for Mosel_G1 or Mosel_G2; the first = assigns and the
+                ' AppoptionAll is True only for S0_Solution_With_No_Hdd or P0_Performance_With_No_Hdd; the first = assigns and the
                 ' others compare.
-                AppoptionAll = myModelType = CDevice.DeviceModelType.Mosel_G1 Or myModelType = CDevice.DeviceModelType.Mosel_G2
+                AppoptionAll = myModelType = CDevice.DeviceModelType.S0_Solution_With_No_Hdd Or myModelType = CDevice.DeviceModelType.P0_Performance_With_No_Hdd
                 AppoptionCompact = myDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SupportFunction.AppOption.IsFileTypeNoLicence
                 ' Reads (Not AppoptionAll) And AppoptionCompact, the same rule as the overload
                 ' above.
@@ -1209,21 +1209,21 @@ Public Class CProgramKey
             .Add(New CComboBoxListItem("Jpeg", CResource.GetResource("ScanType_Jpeg", "", "")))
             .Add(New CComboBoxListItem("Tiff", CResource.GetResource("FaxIfaxType_Tiff", "", "")))
 
-            ' Xps needs a model other than Mosel_G1 and Mosel_G2 together with
+            ' Xps needs a model other than S0_Solution_With_No_Hdd and P0_Performance_With_No_Hdd together with
             ' IsFileTypeNoLicence. CompactXps also needs isCompactXPS.
-            If Not (myModelType = CDevice.DeviceModelType.Mosel_G1) _
-            And Not (myModelType = CDevice.DeviceModelType.Mosel_G2) _
+            If Not (myModelType = CDevice.DeviceModelType.S0_Solution_With_No_Hdd) _
+            And Not (myModelType = CDevice.DeviceModelType.P0_Performance_With_No_Hdd) _
             And myDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SupportFunction.AppOption.IsFileTypeNoLicence Then
                 .Add(New CComboBoxListItem("Xps", CResource.GetResource("ScanFaxType_Xps", "", "")))
             End If
-            If (isCompactXPS = True) AndAlso (Not (myModelType = CDevice.DeviceModelType.Mosel_G1) _
-            And Not (myModelType = CDevice.DeviceModelType.Mosel_G2) _
+            If (isCompactXPS = True) AndAlso (Not (myModelType = CDevice.DeviceModelType.S0_Solution_With_No_Hdd) _
+            And Not (myModelType = CDevice.DeviceModelType.P0_Performance_With_No_Hdd) _
             And myDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SupportFunction.AppOption.IsFileTypeNoLicence) Then
                 .Add(New CComboBoxListItem("CompactXps", CResource.GetResource("ScanFaxType_Compact_Xps", "", "")))
             End If
             .Add(New CComboBoxListItem("OfficeOpenXml", CResource.GetResource("ScanFaxType_OfficeOpenXml", "", "")))
-            ' Docx and Xlsx are offered only on Mosel_GX with IsHighiyEfficient set.
-            If IsHighiyEfficient = True AndAlso myModelType = CDevice.DeviceModelType.Mosel_GX Then
+            ' Docx and Xlsx are offered only on P1_Performance_With_Hdd with IsHighiyEfficient set.
+            If IsHighiyEfficient = True AndAlso myModelType = CDevice.DeviceModelType.P1_Performance_With_Hdd Then
                 .Add(New CComboBoxListItem("Docx", CResource.GetResource("ScanFaxType_Docx", "", "")))
                 .Add(New CComboBoxListItem("Xlsx", CResource.GetResource("ScanFaxType_Xlsx", "", "")))
             End If
@@ -1250,18 +1250,18 @@ Public Class CProgramKey
             .Add(New CComboBoxListItem("Jpeg", CResource.GetResource("ScanType_Jpeg", "", "")))
             .Add(New CComboBoxListItem("Tiff", CResource.GetResource("FaxIfaxType_Tiff", "", "")))
 
-            If Not (myModelType = CDevice.DeviceModelType.Mosel_G1) _
-            And Not (myModelType = CDevice.DeviceModelType.Mosel_G2) _
+            If Not (myModelType = CDevice.DeviceModelType.S0_Solution_With_No_Hdd) _
+            And Not (myModelType = CDevice.DeviceModelType.P0_Performance_With_No_Hdd) _
             And myDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SupportFunction.AppOption.IsFileTypeNoLicence Then
                 .Add(New CComboBoxListItem("Xps", CResource.GetResource("ScanFaxType_Xps", "", "")))
             End If
-            If (isCompactXPS = True) AndAlso (Not (myModelType = CDevice.DeviceModelType.Mosel_G1) _
-            And Not (myModelType = CDevice.DeviceModelType.Mosel_G2) _
+            If (isCompactXPS = True) AndAlso (Not (myModelType = CDevice.DeviceModelType.S0_Solution_With_No_Hdd) _
+            And Not (myModelType = CDevice.DeviceModelType.P0_Performance_With_No_Hdd) _
             And myDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SupportFunction.AppOption.IsFileTypeNoLicence) Then
                 .Add(New CComboBoxListItem("CompactXps", CResource.GetResource("ScanFaxType_Compact_Xps", "", "")))
             End If
             .Add(New CComboBoxListItem("OfficeOpenXml", CResource.GetResource("ScanFaxType_OfficeOpenXml", "", "")))
-            If IsHighiyEfficient = True AndAlso myModelType = CDevice.DeviceModelType.Mosel_GX Then
+            If IsHighiyEfficient = True AndAlso myModelType = CDevice.DeviceModelType.P1_Performance_With_Hdd Then
                 .Add(New CComboBoxListItem("Docx", CResource.GetResource("ScanFaxType_Docx", "", "")))
                 .Add(New CComboBoxListItem("Xlsx", CResource.GetResource("ScanFaxType_Xlsx", "", "")))
             End If

@@ -346,7 +346,7 @@ Namespace GUI.Main
         Private Sub ImportAddressFromFile(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileImportFromFile.Click
             Dim import As New FileIO.CFileImport(Me)
             Dim device As DataObjectV67.CDevice = Me.TargetDevice
-            If import.ExecuteImportAddress(device, Me.TargetDeviceManagementInfo, m_Plugin.HelpFolderPath, Now.ToString()) Then
+            If import.ExecuteImportAddress(device, Me.TargetDeviceManagementInfo, m_Plugin.HelpFolderPath, Now.ToString(), device.DeviceData.DeviceAdminSetting.PermanentSetting.Security.IsPkiMode) Then
                 Me.TargetDevice = device
                 BuildFunctionTree()
             ElseIf Not import.UserCancel Then
@@ -369,7 +369,7 @@ Namespace GUI.Main
                 End If
                 Return
             End If
-            Dim control As New AuthRestore.AuthRestoreControl(Me.TargetDeviceManagementInfo, device, Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath, import.bDeviceConflict, import.CanUseAuthDevice)
+            Dim control As New AuthRestore.AuthRestoreControl(Me.TargetDeviceManagementInfo, device, Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath, import.bDeviceConflict, import.CanUseAuthDevice, False, False)
             If Not control.Execute() Then Return
             Me.TargetDeviceManagementInfo = control.ResultManagementInfo
             Me.TargetDevice = control.ResultDevice
@@ -381,7 +381,7 @@ Namespace GUI.Main
         ''' and shows what the device holds after it.
         ''' </summary>
         Private Sub RestoreAuthSetting(ByVal sender As Object, ByVal e As EventArgs) Handles mnuAuthRestore.Click
-            Dim control As New AuthRestore.AuthRestoreControl(Me.TargetDeviceManagementInfo, Me.TargetDevice, Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath, False, True)
+            Dim control As New AuthRestore.AuthRestoreControl(Me.TargetDeviceManagementInfo, Me.TargetDevice, Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath, False, True, False, False)
             If Not control.Execute() Then Return
             Me.TargetDeviceManagementInfo = control.ResultManagementInfo
             Me.TargetDevice = control.ResultDevice

@@ -18,5 +18,8 @@ Namespace GUI.Main.AuthRestore
         Public LogFilename As String = ""
         Public ManagementInfo As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
         Public Device As DataObjectV67.CDevice
+        Public DeviceConflict As Boolean
+        Public EnableAuthDevice As Boolean = True
+        Public IsDeviceVendorKM As Boolean
     End Class
 End Namespace

@@ -21,6 +21,10 @@ Namespace GUI.Main.AuthRestore
         Private m_Page As IWizardPanel
 
         Public Property AuthRestoreSetting() As AuthRestoreSetting
+        ''' <summary>The device is the vendor's own model: its tracks must be off for a restore (the confirm page checks it).</summary>
+        Public Property IsVendorKM() As Boolean
+        ''' <summary>Whether the device's IP filter can be set now; kept for the pages.</summary>
+        Public Property CanIpfilterNow() As Boolean
 
         Public Sub New(ByVal _HelpFolderPath As String)
             m_HelpFolderPath = _HelpFolderPath
@@ -43,6 +47,7 @@ Namespace GUI.Main.AuthRestore
 
         Protected Overrides Sub OnLoad(ByVal e As EventArgs)
             MyBase.OnLoad(e)
+            Me.AuthRestoreSetting.IsDeviceVendorKM = Me.IsVendorKM
             Dim confirm As New AuthRestoreConfirmPanel
             confirm.AuthRestoreSetting = Me.AuthRestoreSetting
             ShowPage(confirm)
@@ -83,9 +88,9 @@ Namespace GUI.Main.AuthRestore
             Dim sequence As IComExecutable
             With Me.AuthRestoreSetting
                 If .ManagementInfo.IsLocalFileManagement Then
-                    sequence = New CAuthRestoreWriteLocal(.Device, .LogFolderPath, .DataFolderPath, .CryptoKey, .CanRestoreAuthCounter, .CanRestoreReferLicence)
+                    sequence = New CAuthRestoreWriteLocal(.Device, .LogFolderPath, .DataFolderPath, .CryptoKey, .CanRestoreAuthCounter, .CanRestoreReferLicence, .EnableAuthDevice, True)
                 Else
-                    sequence = New CAuthRestoreWriteSequence(.Device, .LogFolderPath, .DataFolderPath, .CryptoKey, .CanRestoreAuthCounter, .CanRestoreReferLicence)
+                    sequence = New CAuthRestoreWriteSequence(.Device, .LogFolderPath, .DataFolderPath, .CryptoKey, .CanRestoreAuthCounter, .CanRestoreReferLicence, .EnableAuthDevice, True)
                 End If
                 sequence.DeviceManagementInfo = .ManagementInfo
                 sequence.Parent = Me

@@ -145,7 +145,7 @@ Namespace GUI.Main.Controls
 
                         ' With the Count limit the start row and selected count below define the
                         ' range to read.
-                        .Limit = ImportFixed.ELimit.Count
+                        .Limit = ImportFixed.ELimit.LIMIT_NO
                         .ListStartRowCount = intListStartRowCount
                         .ListSelectRowCount = intListSelectRowCount
 
@@ -189,15 +189,15 @@ Namespace GUI.Main.Controls
                 ' same as success.
                 Select Case .Result.Status
 
-                    Case ImportFixed.EStatus.Success
+                    Case ImportFixed.EStatus.OK
 
                         ' A LimitListSelect value other than these two leaves the row at 0, the
                         ' Integer default.
                         Select Case .Result.LimitListSelect
 
-                            Case ImportFixed.ELimitListSelect.NoSelect
+                            Case ImportFixed.ELimitListSelect.START_ROW
                                 intCollectionSelectRow = 0
-                            Case ImportFixed.ELimitListSelect.Select
+                            Case ImportFixed.ELimitListSelect.SELECT_ROW
                                 intCollectionSelectRow = intSelectRow
                         End Select
 
@@ -214,7 +214,7 @@ Namespace GUI.Main.Controls
                             strMsgID = "Message_FailedDataLoad"
                         End If
 
-                    Case ImportFixed.EStatus.Failure
+                    Case ImportFixed.EStatus.NONE
 
                         strMsgID = "Message_FailedDataLoad"
 
@@ -258,7 +258,7 @@ Namespace GUI.Main.Controls
                     ' 読み込み件数情報設定
                     With .ImportLimitSetting
 
-                        .Limit = ImportFixed.ELimit.Max
+                        .Limit = ImportFixed.ELimit.LIMIT_YES
                         ' Caps the import at the count CTrack.GetEmptyCount returns for this
                         ' device's authentication data, not at a fixed maximum.
                         .LimitMaxRowCount = CTrack.GetEmptyCount(objDeviceInfo.DeviceData.Authentication)
@@ -290,7 +290,7 @@ Namespace GUI.Main.Controls
                 ' same as success.
                 Select Case .Result.Status
 
-                    Case ImportFixed.EStatus.Success
+                    Case ImportFixed.EStatus.OK
 
                         '全項目上書き
                         ' データを形式変換する
@@ -316,7 +316,7 @@ Namespace GUI.Main.Controls
                             strMsgID = "Message_FailedDataLoad"
                         End If
 
-                    Case ImportFixed.EStatus.Failure
+                    Case ImportFixed.EStatus.NONE
 
                         strMsgID = "Message_FailedDataLoad"
 

@@ -80,10 +80,10 @@ Namespace GUI.Main.FileIO
             For Each ab As v4.DataObjectV67.Device.Address.CAbbr In _CurrentDeviceImport.DeviceData.Address.AbbrCollection
                 ' NetBIOS entries get a new box mode with an empty BoxID, so no box setting from
                 ' the file is carried over.
-                If ab.WhatIsMySendMode = v4.DataObjectV67.Device.Common.CEnumDefine.SendModeType.S3_NetBios Then
+                If ab.WhatIsMySendMode = v4.DataObjectV67.Device.Common.CEnumDefine.SendModeType.Box Then
                     ab.SendConfiguration.AddressInfo.BoxMode = New v4.DataObjectV67.Device.Address.Parameter.CBoxMode
                     ab.SendConfiguration.AddressInfo.BoxMode.BoxID = ""
-                ElseIf ab.WhatIsMySendMode = v4.DataObjectV67.Device.Common.CEnumDefine.SendModeType.S1_Smb Then
+                ElseIf ab.WhatIsMySendMode = v4.DataObjectV67.Device.Common.CEnumDefine.SendModeType.Smb Then
                     ' In PKI mode, SMB credentials from the file are cleared rather than restored.
                     If _PKIModeRuning Then
                         ab.SendConfiguration.AddressInfo.SmbMode.User = String.Empty
@@ -93,10 +93,10 @@ Namespace GUI.Main.FileIO
             Next
 
             For Each pk As v4.DataObjectV67.Device.Address.CProgramKey In _CurrentDeviceImport.DeviceData.Address.ProgramKeyCollection
-                If pk.WhatIsMySendMode = v4.DataObjectV67.Device.Common.CEnumDefine.SendModeType.S3_NetBios Then
+                If pk.WhatIsMySendMode = v4.DataObjectV67.Device.Common.CEnumDefine.SendModeType.Box Then
                     pk.SendConfiguration.AddressInfo.BoxMode = New v4.DataObjectV67.Device.Address.Parameter.CBoxMode
                     pk.SendConfiguration.AddressInfo.BoxMode.BoxID = ""
-                ElseIf pk.WhatIsMySendMode = v4.DataObjectV67.Device.Common.CEnumDefine.SendModeType.S1_Smb Then
+                ElseIf pk.WhatIsMySendMode = v4.DataObjectV67.Device.Common.CEnumDefine.SendModeType.Smb Then
                     If _PKIModeRuning Then
                         pk.SendConfiguration.AddressInfo.SmbMode.User = String.Empty
                         pk.SendConfiguration.AddressInfo.SmbMode.Password = String.Empty

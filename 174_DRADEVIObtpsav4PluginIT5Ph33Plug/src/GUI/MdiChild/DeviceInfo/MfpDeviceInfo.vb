@@ -94,21 +94,21 @@ Public Class MfpDeviceInfo
     ''' </summary>
     Private Function getIconIndex(ByVal currentStatus As CScannerStatus.EDeviceScannerStatus) As Integer
         Select Case currentStatus
-            Case CScannerStatus.EDeviceScannerStatus.OUT_OF_ODR
+            Case CScannerStatus.EDeviceScannerStatus.Attention
                 Return 0
-            Case CScannerStatus.EDeviceScannerStatus.IMPORTANT
+            Case CScannerStatus.EDeviceScannerStatus.Caution
                 Return 0
-            Case CScannerStatus.EDeviceScannerStatus.ERROR
+            Case CScannerStatus.EDeviceScannerStatus.Error1
                 Return 2
-            Case CScannerStatus.EDeviceScannerStatus.ERR_STOP
+            Case CScannerStatus.EDeviceScannerStatus.Error2
                 Return 2
-            Case CScannerStatus.EDeviceScannerStatus.ERR_DOWN
+            Case CScannerStatus.EDeviceScannerStatus.Fatal
                 Return 2
-            Case CScannerStatus.EDeviceScannerStatus.CONDITIONAL
+            Case CScannerStatus.EDeviceScannerStatus.NotReady
                 Return 0
-            Case CScannerStatus.EDeviceScannerStatus.WARNING
+            Case CScannerStatus.EDeviceScannerStatus.Ready
                 Return 1
-            Case CScannerStatus.EDeviceScannerStatus.POWEROFF_OR_NOT_ACCESS
+            Case CScannerStatus.EDeviceScannerStatus.Unknown
                 Return 0
             Case Else
                 Return 0

@@ -153,29 +153,29 @@ Namespace GUI.Setting.Address.UserControl
                         Case SendModeType.Ifax
                             nIndex = IMAGE_INDEX_Ifax
                             '20140707 ADD START
-                        Case SendModeType.Invalid
+                        Case SendModeType.NotRegistered
                             ' Program keys show their own no-entry icon (16) for Invalid, while
                             ' addresses use the generic one (0).
                             nIndex = IMAGE_INDEX_ProgramNO_ENTRY
                             '20140707 ADD END
-                        Case SendModeType.WEB_DAV
+                        Case SendModeType.None
                             ' 開発中
                             nIndex = IMAGE_INDEX_NO_ENTRY
-                        Case SendModeType.SIP
+                        Case SendModeType.SipFax
                             nIndex = IMAGE_INDEX_ProgramSipFax
-                        Case SendModeType.IP_ADDRESS_FAX
+                        Case SendModeType.IPAddressFax
                             nIndex = IMAGE_INDEX_ProgramIPAddressFax
                             '20140718 ADD START
-                        Case SendModeType.ABROAD_FORWARD_ADDRESS
+                        Case SendModeType.Abbr
                             ' Only program keys map the forward-address and forward-group send
                             ' modes to icons.
                             nIndex = IMAGE_INDEX_ProgramAbbr
-                        Case SendModeType.ABROAD_FORWARD_GROUP
+                        Case SendModeType.GroupAbbr
                             nIndex = IMAGE_INDEX_ProgramGroup
                             '20140718 ADD END
                             '20151105 ADD START
                             'Icon追加
-                        Case SendModeType.WEBDAV
+                        Case SendModeType.WebDav
                             nIndex = IMAGE_INDEX_ProgramWebDav
                             '20151105 ADD E N D
                         Case Else

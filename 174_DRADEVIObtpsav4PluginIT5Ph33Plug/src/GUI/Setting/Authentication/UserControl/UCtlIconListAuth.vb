@@ -97,13 +97,13 @@ Public Class UCtlIconListAuth
                 Case Else
                     ' Unknown server types fall back to the blank NoEntry icon.
                     Select Case .WhatIsMyServerType()
-                        Case DataObjectV67.Device.Common.CEnumDefine.AuthServerType.AD
+                        Case DataObjectV67.Device.Common.CEnumDefine.AuthServerType.ActiveDirectory
                             intWork = IMAGE_INDEX_ActiveDirectory
-                        Case DataObjectV67.Device.Common.CEnumDefine.AuthServerType.NTLMv1
+                        Case DataObjectV67.Device.Common.CEnumDefine.AuthServerType.Ntlm
                             intWork = IMAGE_INDEX_NTLMv1
-                        Case DataObjectV67.Device.Common.CEnumDefine.AuthServerType.NTLMv2
+                        Case DataObjectV67.Device.Common.CEnumDefine.AuthServerType.Ntlmv2
                             intWork = IMAGE_INDEX_NTLMv2
-                        Case DataObjectV67.Device.Common.CEnumDefine.AuthServerType.LDAP
+                        Case DataObjectV67.Device.Common.CEnumDefine.AuthServerType.Ldap
                             intWork = IMAGE_INDEX_LDAP
                         Case Else
                             intWork = IMAGE_INDEX_NO_ENTRY
