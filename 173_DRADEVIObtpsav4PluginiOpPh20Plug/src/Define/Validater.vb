@@ -71,11 +71,18 @@ Namespace Define
             Return True
         End Function
 
+        ''' <summary>Checks one object, with the setting it is read with where it has one (plug-in 174 calls it so).</summary>
+        Public Shared Function Executes(ByVal objTarget As Object, Optional ByVal objParent As Object = Nothing) As Boolean
+            Return Execute(objTarget)
+        End Function
+
     End Class
 
     ''' <summary>One error of a check: its kind and the pattern that was not met.</summary>
     Public Class ErrorListItem
         Public Property ErrorStatus() As Constant.Fixed.ERR_STATUS
         Public Property ErrorFormatPatternValue() As String = ""
+        ''' <summary>The category of the checked setting (plug-in 174 takes its server-down entries out by it).</summary>
+        Public Property ErrorCatecory() As Constant.Fixed.CATEGORY
     End Class
 End Namespace

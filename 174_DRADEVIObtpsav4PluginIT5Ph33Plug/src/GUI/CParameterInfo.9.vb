@@ -379,7 +379,7 @@ Namespace GUI
 
         Public Function IsHddInstalled(ByVal objDeviceInfo As CDevice) As Boolean
             Try
-                Dim objDetailInfo As DRADEVIO.bt.psa.v4.DataObjectV67.Device.AdminSetting.DetailInfo.CDeviceDetailInfo
+                Dim objDetailInfo As DRADEVIO.bt.psa.v4.DataObjectV67.Device.AdminSetting.CDeviceDetailInfo
                 objDetailInfo = objDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo
                 ' Any missing object on the way to the HDD option returns False instead of
                 ' throwing.

@@ -45,7 +45,6 @@ Namespace MainControl
                 Dim newSendBox As New DataObjectV67.Device.Box.CBoxInfo
                 newSendBox.ComInf.BoxName = _Device.DeviceData.DeviceAdminSetting.NetworkSetting.MailReceive.MailReceivePrint.CompulsionBox.BoxDesignationName
                 newSendBox.IsGenFormatAutoCnv = _Device.DeviceData.DeviceAdminSetting.NetworkSetting.MailReceive.MailReceivePrint.CompulsionBox.IsGenFormatAutoCnv
-                newSendBox.IsSmbEncryption = _Device.DeviceData.DeviceAdminSetting.NetworkSetting.MailReceive.MailReceivePrint.CompulsionBox.IsSmbEncryption
                 newSendBox.CreateInf.UserName = "Public"
                 ' getEmptyBoxId is given the current UserBoxList. Every new box is added to that
                 ' list before the next ID is requested.
@@ -72,7 +71,6 @@ Namespace MainControl
                                 newBox = New DataObjectV67.Device.Box.CBoxInfo
                                 newBox.ComInf.BoxName = abbr.SendConfiguration.AddressInfo.BoxMode.Name
                                 newBox.IsGenFormatAutoCnv = abbr.SendConfiguration.AddressInfo.BoxMode.IsGenFormatAutoCnv
-                                newBox.IsSmbEncryption = abbr.SendConfiguration.AddressInfo.BoxMode.IsSmbEncryption
                                 newBox.CreateInf.UserName = "Public"
                                 newBox.BoxID = getEmptyBoxId(_Device.DeviceData.DeviceBox.UserBoxList)
                                 newBox.ComInf.BoxAttribute.Attribute = "Public"
@@ -97,7 +95,6 @@ Namespace MainControl
                                 newBox = New DataObjectV67.Device.Box.CBoxInfo
                                 newBox.ComInf.BoxName = progKey.SendConfiguration.AddressInfo.BoxMode.Name
                                 newBox.IsGenFormatAutoCnv = progKey.SendConfiguration.AddressInfo.BoxMode.IsGenFormatAutoCnv
-                                newBox.IsSmbEncryption = progKey.SendConfiguration.AddressInfo.BoxMode.IsSmbEncryption
                                 newBox.CreateInf.UserName = "Public"
                                 newBox.BoxID = getEmptyBoxId(_Device.DeviceData.DeviceBox.UserBoxList)
                                 newBox.ComInf.BoxAttribute.Attribute = "Public"

@@ -20,10 +20,10 @@ Namespace Utility
         Public Const SUBITEM_NAME As Integer = 2
         Public Const SUBITEM_SERVER_TYPE As Integer = 3
 
-        Public Shared Function IsEdited(objServerSetting As CAuthSetting) As Boolean
+        Public Shared Function IsEdited(objServerSetting As DataObjectV67.Device.UserAuth.CAuthSetting) As Boolean
             Return objServerSetting.IsServerEdited()
         End Function
-        Public Shared Function IsError(objServerSetting As CAuthSetting) As Boolean
+        Public Shared Function IsError(objServerSetting As DataObjectV67.Device.UserAuth.CAuthSetting) As Boolean
             Return objServerSetting.IsServerError()
         End Function
 

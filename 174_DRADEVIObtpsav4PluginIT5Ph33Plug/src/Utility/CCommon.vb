@@ -64,7 +64,7 @@ Namespace Utility
             '確認用に宣言
 
             '宛先情報 個別
-            Dim objAbbr As CAbbr = New CAbbr
+            Dim objAbbr As Address.CAbbr = New Address.CAbbr
             With objDeviceData.Address.AbbrCollection
                 ' Index 1999 for abbreviations and 99 for groups and program keys must exist in
                 ' their collections, or Item fails before any comparison.
@@ -87,7 +87,7 @@ Namespace Utility
             End With
 
             '宛先情報 グループ
-            Dim objGroupAbbr As CGroupAbbr = New CGroupAbbr
+            Dim objGroupAbbr As Address.CGroupAbbr = New Address.CGroupAbbr
             With objDeviceData.Address.GroupAbbrCollection
                 intIndex = 99
                 objGroupAbbr.GroupAbbrNo = .Item(intIndex).GroupAbbrNo

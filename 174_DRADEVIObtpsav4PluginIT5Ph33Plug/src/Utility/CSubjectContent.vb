@@ -70,7 +70,7 @@ Public Class CSubjectContent
 			If objPageNameList(i).IsEntry Then
 				' The error text is not kept; only the flag records a failure.
 				If Not Validator(objPageNameList(i), strErrorRes) Then
-					objPageNameList(i).EditFlag = EEditFlag.OnError
+					objPageNameList(i).EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
 				End If
 			End If
 		Next

@@ -101,7 +101,7 @@ Namespace Utility
 		'''	<paramref name="strErrorResource">エラーが起きた場合有効</paramref>
 		Public Shared Function Validator(ByRef objUserInfo As CUserInfo, _
 		                                 ByVal objSecurity As CSecurity, _
-		                                 ByVal objAuthSetting As CAuthSetting, _
+		                                 ByVal objAuthSetting As DataObjectV67.Device.UserAuth.CAuthSetting, _
 		                                 ByVal intListIndex As Integer, _
 		                                 ByVal objUserCollection As CUserInfoCollection, _
 		                                 ByVal objTrackCollection As CTrackInfoCollection, _
@@ -126,7 +126,7 @@ Namespace Utility
 				' Checks run in this order: characters, password, track, name, card. The first
 				' failure returns at once, so only one error resource is reported per user.
 				objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnError
-				strErrorResource = Define.Validater.ErrorStatus.ToResource(Define.Validater.ErrorFormatPatternValue)
+				strErrorResource = CValidateError.ToResource(Define.Validater.ErrorStatus, Define.Validater.ErrorFormatPatternValue)
 				Return False
 			End If
 
@@ -372,7 +372,7 @@ Namespace Utility
 		''' <paramref name="blnDoTrackSetting">トラック機能使用するかどうか</paramref>
 		Public Shared Sub ImportDataValidator(ByVal objUserCollection As CUserInfoCollection, _
 		                                      ByVal objSecurity As CSecurity, _
-		                                      ByVal objAuthSetting As CAuthSetting, _
+		                                      ByVal objAuthSetting As DataObjectV67.Device.UserAuth.CAuthSetting, _
 		                                      ByVal objTrackCollection As CTrackInfoCollection, _
 		                                      ByVal blnDoTrackSetting As Boolean, _
 		                                      ByVal objDeviceInfo As CAuthDeviceSetting, _
@@ -415,7 +415,7 @@ Namespace Utility
 		''' <paramref name="blnDoTrackSetting">トラック機能使用するかどうか</paramref>
 		Public Shared Sub AllValidator(ByVal objUserCollection As CUserInfoCollection, _
 		                               ByVal objSecurity As CSecurity, _
-		                               ByVal objAuthSetting As CAuthSetting, _
+		                               ByVal objAuthSetting As DataObjectV67.Device.UserAuth.CAuthSetting, _
 		                               ByVal objTrackCollection As CTrackInfoCollection, _
 		                               ByVal blnDoTrackSetting As Boolean, _
 		                               ByVal objDeviceInfo As CAuthDeviceSetting, _
@@ -445,7 +445,7 @@ Namespace Utility
 		''' <paramref name="blnDoTrackSetting">トラック機能使用するかどうか</paramref>
 		''' <paramref name="objUserCollection">new user data</paramref>
 		''' <paramref name="objOriginalUserCollection">original user data</paramref>
-		Public Shared Sub AllValidator(ByVal objAuthSetting As CAuthSetting, _
+		Public Shared Sub AllValidator(ByVal objAuthSetting As DataObjectV67.Device.UserAuth.CAuthSetting, _
 		                      ByVal objSecurity As CSecurity, _
 		                      ByVal objTrackCollection As CTrackInfoCollection, _
 		                      ByVal blnDoTrackSetting As Boolean, _
@@ -497,7 +497,7 @@ Namespace Utility
 		Public Shared Function IsDuplicate(ByVal objUserInfo As CUserInfo, _
 		                                   ByVal intListIndex As Integer, _
 		                                   ByVal objUserDataCollection As CUserInfoCollection, _
-		                                   ByVal objAuthSetting As CAuthSetting) As Boolean
+		                                   ByVal objAuthSetting As DataObjectV67.Device.UserAuth.CAuthSetting) As Boolean
 
 			'サーバー認証の場合、BasicIDの制限をかけないため。
 			If objAuthSetting.AuthMode.AuthType = "Server" Then
@@ -542,7 +542,7 @@ Namespace Utility
 			intMaxCount = GetMaxCount(objAuthentication)
 			'GP認証は上限数で動的なため、下記を通す必要あり
 			If (objAuthentication.AuthSetting.AuthMode.AuthType = "DeviceAndExtServer") Then
-				Dim objAuthSetting As CAuthSetting = objAuthentication.AuthSetting
+				Dim objAuthSetting As DataObjectV67.Device.UserAuth.CAuthSetting = objAuthentication.AuthSetting
 				intMaxCount = CInt(objAuthSetting.AuthMode.AssignedAuthUser)
 				objAuthSetting = Nothing
 			End If
@@ -1132,7 +1132,7 @@ Namespace Utility
         ''' <param name="objAuthSetting">認証設定情報</param>
         ''' <returns>True:重複している、False:重複していない</returns>
         ''' <remarks></remarks>
-        Public Shared Function IsDuplicate_IcCard(ByVal objUserInfo As CUserInfo, ByVal intListIndex As Integer, ByVal objUserDataCollection As CUserInfoCollection, ByVal objAuthSetting As CAuthSetting) As Boolean
+        Public Shared Function IsDuplicate_IcCard(ByVal objUserInfo As CUserInfo, ByVal intListIndex As Integer, ByVal objUserDataCollection As CUserInfoCollection, ByVal objAuthSetting As DataObjectV67.Device.UserAuth.CAuthSetting) As Boolean
             Dim blnResult As Boolean = False
             Dim intLoop As Integer
             With objUserDataCollection

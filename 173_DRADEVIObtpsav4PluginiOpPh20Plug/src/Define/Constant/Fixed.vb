@@ -149,6 +149,8 @@ Namespace Define.Constant
             WEBDAVSERVER
             WEBDAV
             WEBSERVICE
+            ' The external server's down limit, which plug-in 174's checks name.
+            SERVERDOWNLIMIT
 
         End Enum
 
@@ -1024,6 +1026,8 @@ Namespace Define.Constant
             AuthMode_ServerSetting_FunctionLimit_EnableScanToUsb ' #2524 Ver.22.02
             '#3111　Ver.32 E N D
             TrackMode_TrackType 'Ver.33 #2876
+            ' The print-easy authentication switch, which plug-in 174's security check names.
+            AuthMode_PrintEasyAuthenticationEnable
         End Enum
 
         ' #2943 Ver.31 Start

@@ -264,6 +264,20 @@ Namespace GUI.Main
             Return m_Views(Array.IndexOf(m_ParameterInfo.FunctionValueArray, tvwFunction.SelectedNode.Tag))
         End Function
 
+        ''' <summary>The tree shows no auth LDAP server node (its page is held nowhere).</summary>
+        Public ReadOnly Property ExistsAuthLdapSetingNode() As Boolean
+            Get
+                Return False
+            End Get
+        End Property
+
+        ''' <summary>The tree shows no print-easy authentication node (its page is held nowhere).</summary>
+        Public ReadOnly Property ExsitPrintEasySettingNode() As Boolean
+            Get
+                Return False
+            End Get
+        End Property
+
         ''' <summary>
         ''' True when the device counts its accounts by password only.
         ''' </summary>

@@ -191,9 +191,9 @@ Public Class AuthRestoreConfirmPanel
 #Region "Private方"
 
     Private Sub SetAuthenticateMode()
-        If m_AuthRestoreSetting.Device.DeviceDataB01.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackPasswordVerify OrElse _
-           m_AuthRestoreSetting.Device.DeviceDataB01.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackPasswordOnlyVerify OrElse _
-           m_AuthRestoreSetting.Device.DeviceDataB01.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.IcPasswordVerify Then
+        If m_AuthRestoreSetting.Device.DeviceDataB01.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackAccount OrElse _
+           m_AuthRestoreSetting.Device.DeviceDataB01.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackPasswordOnly OrElse _
+           m_AuthRestoreSetting.Device.DeviceDataB01.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuth Then
             Dim authMode As CAuthSetting.EAuthModeSimple = m_AuthRestoreSetting.Device.DeviceDataB01.Authentication.AuthSetting.SimpleAuthenticateMode
         End If
     End Sub
@@ -267,6 +267,28 @@ Public Class AuthRestoreConfirmPanel
         End Set
     End Property
 #End Region
+
+    ''' <summary>
+    ''' Lists what the restore writes: the authentication mode, and the counts of the users and
+    ''' tracks the mode keeps, as 038's page lists them.
+    ''' </summary>
+    Private Sub setListView()
+        Dim objAuthentication As DataObjectV67.Device.CAuthentication = Me.m_AuthRestoreSetting.Device.DeviceData.Authentication
+        Dim intMax, intEntry, intEmpty, intError As Integer
+
+        Me.lstRestoreData.Columns.Add("", 220)
+        Me.lstRestoreData.Columns.Add("", 320)
+        Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("ListColumn_AuthModeSetting", "", ""), CWizardResource.GetAuthModeDisplayExpression(objAuthentication.AuthSetting)}))
+        If Me.IsAuthSettingNone(objAuthentication.AuthSetting) Then Return
+        If Me.DoUserSetting(objAuthentication.AuthSetting) Then
+            Utility.CUser.DataCount(objAuthentication, intMax, intEntry, intEmpty, intError)
+            Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("GUI.Main.AuthRestore.UserCount", "", ""), intEntry.ToString()}))
+        End If
+        If Me.DoTrackSetting(objAuthentication.AuthSetting) Then
+            Utility.CTrack.DataCount(objAuthentication, intMax, intEntry, intEmpty, intError)
+            Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("GUI.Main.AuthRestore.TrackCount", "", ""), intEntry.ToString()}))
+        End If
+    End Sub
 
 End Class
 End Namespace

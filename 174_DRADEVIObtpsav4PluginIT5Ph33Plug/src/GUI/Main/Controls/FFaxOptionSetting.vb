@@ -7,7 +7,7 @@ Public Class FFaxOptionSetting
 #Region "メンバー変数"
     Private myParameterInfo As CParameterInfo
     Private mySendMode As CEnumDefine.SendModeType = CEnumDefine.SendModeType.Fax
-    Private myDeviceType As CEnumDefine.TargetModelType = CEnumDefine.TargetModelType.Mono
+    Private myDeviceType As CEnumDefine.TargetModelType = CEnumDefine.TargetModelType.Monochrome
 #End Region
 
     Public Sub New(ByVal _ParameterInfo As CParameterInfo)

@@ -68,7 +68,7 @@ Public Class MfpBoxList
         ' Entry k sets the compare mode for list column k. Only column 1, the box ID, is compared
         ' as a number.
         myColumnModes(0) = CListViewComparer.EComparerMode.String
-        myColumnModes(1) = CListViewComparer.EComparerMode.Numeric
+        myColumnModes(1) = CListViewComparer.EComparerMode.Integer
         myColumnModes(2) = CListViewComparer.EComparerMode.String
         myColumnModes(3) = CListViewComparer.EComparerMode.String
         myColumnModes(4) = CListViewComparer.EComparerMode.String
