@@ -40,13 +40,10 @@ Public Class Plugin001Tests
     Private Function NewPlugin(Optional ByVal localFileName As String = Nothing) As CAmrPh10Plugin
         Dim plugin As New CAmrPh10Plugin With {.DataFolderPath = m_Folder & Path.DirectorySeparatorChar, .LogFolderPath = m_Folder, .HelpFolderPath = m_Folder, .CryptoKey = CryptoKey, .MessageBoxTitle = "Plugin001Tests"}
         Dim dmi As New CDeviceManagementInfo With {.HostAddress = "127.0.0.1:" & m_Device.Port, .RegisterName = "stand-in"}
-        ' The address book and the users and tracks are read and written (the functions V4.1's load reads), nothing else.
+        ' As 042's device list gives it (CConverter.BeanToDeviceManagement): every function, loaded by default.
         For Each func As PluginDefine.CEnumDefine.EFunction In [Enum].GetValues(GetType(PluginDefine.CEnumDefine.EFunction)).Cast(Of PluginDefine.CEnumDefine.EFunction).Distinct()
-            Dim config As New CLoadConfig(func)
-            config.DoLoad = (func = PluginDefine.CEnumDefine.EFunction.Address OrElse func = PluginDefine.CEnumDefine.EFunction.AuthorityGroup OrElse func = PluginDefine.CEnumDefine.EFunction.UserAuth)
-            config.DoWrite = config.DoLoad
-            config.LoadOption = PluginDefine.CEnumDefine.ELoadOption.FromDevice
-            dmi.LoadConfigList.Add(config)
+            dmi.LoadConfigList.Add(New CLoadConfig(func) With {.CanOperate = plugin.CanOperateFunctionEx(func, dmi.SysObjectId) OrElse plugin.CanOperateFunction(func, dmi.SysObjectId)})
+            dmi.AccessPermissionList.Add(New CAccessPermission(func, True))
         Next
         If localFileName IsNot Nothing Then
             dmi.IsLocalFileManagement = True
@@ -146,6 +143,7 @@ Public Class Plugin001Tests
         Dim abbrView As Form = ShowFunction(view, CAmrPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
         Dim rows = Find(Of ListView)(abbrView, "lstDial").Items.Cast(Of ListViewItem).Where(Function(i) i.SubItems(2).Text <> "")
         Assert.Equal({"Sales", "Support", "Accounts"}, rows.Select(Function(i) i.SubItems(2).Text))
+        Assert.Equal({"sales@example.com", "support@example.com", "accounts@example.com"}, rows.Select(Function(i) i.SubItems(4).Text))
     End Sub
 
     <Fact>

@@ -60,11 +60,12 @@ Namespace MainControl
 
             ' Items are converted one to one in the same order; duplicates are kept.
             For i As Integer = 0 To sourceList.Count - 1
+                ' The program passes all of its functions; the backup keeps those its EFunction names.
+                If Not [Enum].IsDefined(GetType(DRADEVIO.bt.psa.v4.BackupV41.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList(i).FunctionKind.ToString) Then Continue For
                 Dim accessPermession As New DRADEVIO.bt.psa.v4.BackupV41.MfpData.DeviceManagement.CAccessPermission
 
                 ' Enums are mapped by name: the v2 value's text is parsed as a v4 EFunction name,
-                ' case-sensitively. A name missing from EFunction throws ArgumentException. An
-                ' undefined v2 value gives digits, which Parse accepts as a number.
+                ' case-sensitively.
                 accessPermession.FunctionKind = [Enum].Parse(GetType(DRADEVIO.bt.psa.v4.BackupV41.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList(i).FunctionKind.ToString)
                 accessPermession.HavePermission = sourceList(i).HavePermission
                 destList.Add(accessPermession)
