@@ -5,7 +5,8 @@
 ' element per message family (AppReqGet<F>, AppReqSet<F> or AppReqCreate<F>, AppReqDelete<F>,
 ' AppReqClear<F>; a Get of a list's Wrap name, AppReqGetUserBoxList, reads that list):
 '   - a setting family holds <Item Name="<RequestItem>"> elements: a Set stores its payload under
-'     the RequestItem it names ("" without one), a Get returns what is stored for each RequestItem;
+'     the RequestItem it names ("" without one), keeping the fields of the kept setting it leaves
+'     out; a Get returns what is stored for each RequestItem;
 '   - a list family (attributes List = the entry's element, Key = its key element) holds entries:
 '     a Set adds or replaces entries by key (with CreateCondition/Auto it numbers them itself and
 '     answers the numbers), a Get returns them filtered by its *ListCondition and
@@ -288,8 +289,16 @@ Public Class DeviceState
             stored.SetAttribute("Name", itemName)
             group.AppendChild(stored)
         End If
+        ' A Set changes the fields it names; the fields of the kept setting that it leaves out stay.
+        Dim keptFields As New List(Of XmlElement)(stored.ChildNodes.OfType(Of XmlElement)())
         stored.IsEmpty = True
         For Each element As XmlElement In Import(payload)
+            Dim before As XmlElement = keptFields.Find(Function(k) k.LocalName = element.LocalName)
+            If before IsNot Nothing AndAlso element.HasChildNodes AndAlso element.FirstChild.NodeType = XmlNodeType.Element Then
+                For Each field As XmlElement In before.ChildNodes.OfType(Of XmlElement)().ToList()
+                    If element.Item(field.LocalName) Is Nothing Then element.AppendChild(field)
+                Next
+            End If
             stored.AppendChild(element)
         Next
         Return New DeviceReply

@@ -228,4 +228,40 @@ Public Class Plugin001Tests
         Assert.Equal("Imported", view.TargetDevice.DeviceData.Address.AbbrCollection(0).Name)
     End Sub
 
+    <Fact>
+    Public Sub AddressBookExportedFromTheWindowIsABackupFileOfItsEntries()
+        Dim view As FDeviceView = Open(NewPlugin())
+        ShowFunction(view, CAmrPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Dim exported As String = Path.Combine(m_Folder, "address.bin")
+
+        Answering(Sub() ClickMenu(view, "MenuItem_0_4_0"), Sub(dialog) TypeFileName(dialog, exported))
+        Dim backup As DRADEVIO.bt.psa.v4.DataObjectV41.CDevice = MainControl.CLocalFileConctol.ImportLocalFile(exported, CryptoKey)
+        Assert.Equal({"Sales", "Support", "Accounts"}, Registered(backup.DeviceDataB02.Address.AbbrCollection))
+    End Sub
+
+    <Fact>
+    Public Sub AuthSettingsOfABackupFileAreWrittenBackByTheAuthRestoreWizard()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim backup As String = Path.Combine(m_Folder, "backup.bin")
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, view.TargetDeviceManagementInfo, backup, "backup-key"))
+        ShowFunction(view, CAmrPh10PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+
+        ' The wizard's last page tells how the write to the device ended.
+        Dim result As String = Nothing
+        Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_6"), Sub(dialog)
+                                                                                            TypeFileName(dialog, backup)
+                                                                                            TypePassword(dialog, "backup-key")
+                                                                                            For Each label As Control In dialog.Controls.Find("lblResult_No", True)
+                                                                                                result = label.Text
+                                                                                            Next
+                                                                                        End Sub)
+        Assert.Contains("AuthRestoreWizard", asked)
+        Assert.NotNull(result)
+        Assert.NotEqual("Write Error", result)
+
+        ' The restore deleted the device's users and registered the backup's again.
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"alice", "bob"}, reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Where(Function(u) u.AuthUserSetting.UserType = "User").Select(Function(u) u.AuthUserSetting.UserName))
+    End Sub
+
 End Class
