@@ -257,7 +257,7 @@ Public Class Plugin001Tests
                                                                                         End Sub)
         Assert.Contains("AuthRestoreWizard", asked)
         Assert.NotNull(result)
-        Assert.NotEqual("Write Error", result)
+        Assert.Equal("The auth settings were restored.", result)
 
         ' The restore deleted the device's users and registered the backup's again.
         Dim reopened As FDeviceView = Open(NewPlugin())
