@@ -139,6 +139,7 @@ Public Class Plugin001Tests
 
         Assert.Equal({"Sales", "Support", "Accounts"}, Registered(view.TargetDevice.DeviceData.Address.AbbrCollection))
         Assert.Equal({"alice", "bob"}, view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Where(Function(u) u.AuthUserSetting.UserType = "User").Select(Function(u) u.AuthUserSetting.UserName))
+        Assert.Equal({"Office", "Lab"}, view.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Where(Function(t) t.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(t) t.TrackSetting.TrackName))
 
         Dim abbrView As Form = ShowFunction(view, CAmrPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
         Dim rows = Find(Of ListView)(abbrView, "lstDial").Items.Cast(Of ListViewItem).Where(Function(i) i.SubItems(2).Text <> "")
