@@ -1,4 +1,9 @@
+' Shared with SdkLibV613, which compiles this file with SDKLIBV613 defined.
+#If SDKLIBV613 Then
+Namespace SdkLibV613.ComSequence
+#Else
 Namespace SdkLibV611.ComSequence
+#End If
     ''' <summary>
     ''' OAPエラー定数クラス
     ''' </summary>

@@ -1,3 +1,4 @@
+' Shared with SdkLibV613, which compiles this file with SDKLIBV613 defined.
 #Region "Imports"
 
 Imports DRADEVIO.bt.psa.v4.Utility
@@ -5,7 +6,11 @@ Imports DRADEVIO.bt.psa.v4.Data
 
 #End Region '"Imports"
 
+#If SDKLIBV613 Then
+Namespace SdkLibV613.ComSequence
+#Else
 Namespace SdkLibV611.ComSequence
+#End If
     Partial Public MustInherit Class CSdkSequence
 
 #Region "Member"

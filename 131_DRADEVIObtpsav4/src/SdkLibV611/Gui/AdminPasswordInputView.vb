@@ -1,7 +1,12 @@
+' Shared with SdkLibV613, which compiles this file with SDKLIBV613 defined.
 Imports System.Windows.Forms
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 
+#If SDKLIBV613 Then
+Namespace SdkLibV613.Gui
+#Else
 Namespace SdkLibV611.Gui
+#End If
 
     ''' <summary>
     ''' 管理者パスワード再入力画面: OK で入力したパスワードを DeviceManagementInfo の写しに設定する。

@@ -1,7 +1,16 @@
+' Shared with SdkLibV613, which compiles this file with SDKLIBV613 defined.
 Imports System.Windows.Forms
+#If SDKLIBV613 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV613.Logger
+#Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV611.Logger
+#End If
 
+#If SDKLIBV613 Then
+Namespace SdkLibV613.Gui
+#Else
 Namespace SdkLibV611.Gui
+#End If
 
     ''' <summary>
     ''' 確認ダイアログ共通の配置: 機器情報のラベル、入力欄、ボタンを上から順に並べ、

@@ -1,9 +1,22 @@
+' Shared with SdkLibV613, which compiles this file with SDKLIBV613 defined.
 Imports System.Threading
 Imports System.Windows.Forms
+#If SDKLIBV613 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV613.ComSequence
+#Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV611.ComSequence
+#End If
+#If SDKLIBV613 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV613.Logger
+#Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV611.Logger
+#End If
 
+#If SDKLIBV613 Then
+Namespace SdkLibV613.Gui
+#Else
 Namespace SdkLibV611.Gui
+#End If
 
     ''' <summary>
     ''' 通信中のモーダル進捗画面: 表示されると ComExecutable.Execute を別スレッドで実行し、

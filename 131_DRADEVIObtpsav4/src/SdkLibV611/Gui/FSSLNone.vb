@@ -1,6 +1,11 @@
+' Shared with SdkLibV613, which compiles this file with SDKLIBV613 defined.
 Imports System.Windows.Forms
 
+#If SDKLIBV613 Then
+Namespace SdkLibV613.Gui
+#Else
 Namespace SdkLibV611.Gui
+#End If
 
     ''' <summary>
     ''' SSL なし通信の確認画面: 機器を示し、OK で SSL なしのまま続ける。

@@ -1,6 +1,11 @@
+' Shared with SdkLibV613, which compiles this file with SDKLIBV613 defined.
 Imports System.Windows.Forms
 
+#If SDKLIBV613 Then
+Namespace SdkLibV613.Gui
+#Else
 Namespace SdkLibV611.Gui
+#End If
 
     ''' <summary>
     ''' SSL 証明書確認画面: 機器の証明書(発行者、サブジェクト、有効期間)を示し、Yes/No で答える。

@@ -1,7 +1,12 @@
+' Shared with SdkLibV613, which compiles this file with SDKLIBV613 defined.
 Imports System.IO
 Imports System.Text
 
+#If SDKLIBV613 Then
+Namespace SdkLibV613.Logger
+#Else
 Namespace SdkLibV611.Logger
+#End If
 
     ''' <summary>
     ''' ログフォルダのファイルへ追記するロガー。Close 後の出力は同じファイルを開き直して追記する。

@@ -1,4 +1,9 @@
+' Shared with SdkLibV613, which compiles this file with SDKLIBV613 defined.
+#If SDKLIBV613 Then
+Namespace SdkLibV613.Logger
+#Else
 Namespace SdkLibV611.Logger
+#End If
 
     Public Class CLogUtility
 

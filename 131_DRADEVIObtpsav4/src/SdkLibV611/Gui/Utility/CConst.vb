@@ -1,4 +1,9 @@
+' Shared with SdkLibV613, which compiles this file with SDKLIBV613 defined.
+#If SDKLIBV613 Then
+Namespace SdkLibV613.Gui.Utility
+#Else
 Namespace SdkLibV611.Gui.Utility
+#End If
 
     ''' <summary>
     ''' Constants that the bulk-copy task reads.

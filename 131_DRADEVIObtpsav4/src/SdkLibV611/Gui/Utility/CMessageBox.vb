@@ -1,7 +1,16 @@
+' Shared with SdkLibV613, which compiles this file with SDKLIBV613 defined.
 Imports System.Windows.Forms
+#If SDKLIBV613 Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV613.Logger
+#Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV611.Logger
+#End If
 
+#If SDKLIBV613 Then
+Namespace SdkLibV613.Gui.Utility
+#Else
 Namespace SdkLibV611.Gui.Utility
+#End If
 
     ''' <summary>
     ''' メッセージID(リソース DRADEVIO.bt.psa.v4.SdkLibV611.Message.&lt;ID&gt;)のメッセージボックス。
