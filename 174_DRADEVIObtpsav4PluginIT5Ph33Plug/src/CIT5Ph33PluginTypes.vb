@@ -1,3 +1,4 @@
+' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined: its list (in GUI, as CIT5Ph42PluginTypes) adds the nodes at the enum's end.
 ''' <summary>
 ''' Holds the node kinds for the function tree. Only PanelTypeNone is given an explicit value
 ''' (0); every other member takes its value from its position, one more than the member before
@@ -9,7 +10,12 @@
 ''' assigned holds 0, which is PanelTypeNone, so an unset node reads as having no panel. The
 ''' members are independent values, not bit flags, so they must not be combined with Or.
 ''' </summary>
+#If IT5PH42PLUGIN Then
+Namespace GUI
+Public Class CIT5Ph42PluginTypes
+#Else
 Public Class CIT5Ph33PluginTypes
+#End If
 
 #Region "-GUIのタイプ列挙体を定義-"
 	''' <summary>
@@ -244,8 +250,27 @@ Public Class CIT5Ph33PluginTypes
 		''' <summary>共通給紙設定</summary>
 		AdminCommonPaperHandling
 
+#If IT5PH42PLUGIN Then
+		' IT5Ph42 adds the VLAN side of the address book and the users, and the server group lists.
+		AddressRootTypeVLAN
+		AddressSpeedDialTypeVLAN
+		AddressGroupTypeVLAN
+		AddressProgramTypeVLAN
+		AuthRootTypeVLAN
+		AuthUserTypeVLAN
+		AuthDeviceInfoTypeVLAN
+		AuthServerGroupInfo
+		AuthSimpleServerGroupInfoList
+		AuthSimpleServerGroupServerInfoList
+		AuthICCServerGroupInfoList
+		AuthICCServerGroupServerInfoList
+#End If
+
 	End Enum
 
 #End Region
 
 End Class
+#If IT5PH42PLUGIN Then
+End Namespace
+#End If

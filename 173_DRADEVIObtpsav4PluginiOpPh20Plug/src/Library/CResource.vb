@@ -1,4 +1,4 @@
-' Plug-ins 171, 169 and 174 compile this file too, with ICARUSPH10PLUGIN, GSMIOPPH10PLUGIN or IT5PH33PLUGIN defined.
+' Plug-ins 171, 169, 174 and 176 compile this file too, with ICARUSPH10PLUGIN, GSMIOPPH10PLUGIN, IT5PH33PLUGIN or IT5PH42PLUGIN defined.
 Imports System.IO
 
 Namespace Library
@@ -16,6 +16,8 @@ Namespace Library
         ''' </summary>
 #If ICARUSPH10PLUGIN Then
         Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin."
+#ElseIf IT5PH42PLUGIN Then
+        Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin."
 #ElseIf GSMIOPPH10PLUGIN Then
         Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin."
 #ElseIf IT5PH33PLUGIN Then

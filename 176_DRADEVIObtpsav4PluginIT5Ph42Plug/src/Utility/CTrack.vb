@@ -1,4 +1,4 @@
-Imports DRADEVIO.bt.psa.v2.DataObject
+
 Imports DRADEVIO.bt.psa.v4.DataObjectV613
 Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine

@@ -1,4 +1,10 @@
+' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined: its SdkLib and device data are V6.1.3.
+#If IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV613.ComSequence
+Imports DataObjectV65 = DRADEVIO.bt.psa.v4.DataObjectV613
+#Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV65.ComSequence
+#End If
 
 Namespace GUI.Main
     ''' <summary>

@@ -1,4 +1,8 @@
+' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined: its device data is V6.1.3.
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+#If IT5PH42PLUGIN Then
+Imports DataObjectV65 = DRADEVIO.bt.psa.v4.DataObjectV613
+#End If
 
 Namespace GUI.MdiChild
     ''' <summary>

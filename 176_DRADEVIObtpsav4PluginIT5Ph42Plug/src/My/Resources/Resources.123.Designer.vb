@@ -10,7 +10,6 @@ Namespace My.Resources
     '''</summary>
     Friend Module Resources
         
-        Private resourceCulture As Global.System.Globalization.CultureInfo
         
         Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_IT5Ph42Plugin_Message_ErrorIpsecPolicy_CombinationErrorNo12() As String
             Get

@@ -2,7 +2,6 @@ Namespace My.Resources
 
     Friend Module Resources
 
-        Private resourceCulture As Global.System.Globalization.CultureInfo
 
         Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_IT5Ph42Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlPrintLimit_lblTitleName_Acs() As String
             Get

@@ -3,7 +3,6 @@
 Namespace My.Resources
     Partial Friend Module Resources
 
-        Private resourceCulture As Global.System.Globalization.CultureInfo
 
         Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_IT5Ph42Plugin_GUI_Setting_Address_Group_FSelectMode_lnkHelp() As String
             Get

@@ -10,7 +10,6 @@ Namespace My.Resources
     '''</summary>
     Friend Module Resources
         
-        Private resourceCulture As Global.System.Globalization.CultureInfo
         
         Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_IT5Ph42Plugin_GUI_Setting_Address_ProgramKey_Detail_FCommunicationSetting_pnlMain_pnlSetting_ctlPollingSend_lblDetail() As String
             Get

@@ -42,7 +42,7 @@ Partial Public Class MfpGroupSetting
     '------------------------------------------------------------------------------
     Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, _
                     ByVal _DeviceInfo As CDevice, _
-                    ByVal _ParameterInfo As Plugin.IT5Ph42Plugin.CParameterInfo)
+                    ByVal _ParameterInfo As GUI.CParameterInfo)
 
         MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)
 

@@ -1,6 +1,6 @@
 Namespace GUI.MdiChild.AddressSetting
 Partial Class MfpPageNameSetting
-    Inherits DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.GUI.MdiChild.AddressSetting.AbstractMfpView
+    Inherits DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.GUI.MdiChild.AbstractMfpView
 
     'UserControl はコンポーネント一覧をクリーンアップするために dispose をオーバーライドします。
     <System.Diagnostics.DebuggerNonUserCode()> _

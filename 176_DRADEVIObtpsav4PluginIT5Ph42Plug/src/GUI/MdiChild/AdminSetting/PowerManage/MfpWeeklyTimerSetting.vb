@@ -12,7 +12,7 @@ Namespace GUI.MdiChild.AdminSetting.PowerManage
 ''' DispData and GUIToObject.
 ''' </summary>
 Public Class MfpWeeklyTimerSetting
-    Inherits GUI.MdiChild.AdminSetting.AbstractMfpView
+    Inherits GUI.MdiChild.AbstractMfpView
 
 #Region "宣言"
 

@@ -108,7 +108,7 @@ Partial Public Class UCtlIconListAuth
         Return intImageIndex
     End Function
 
-    Public Shared Function GetImageIndex(ByVal objAddressRangeInfo As CAddressRange) As Integer
+    Public Shared Function GetImageIndex(ByVal objAddressRangeInfo As DataObjectV613.Device.AdminSetting.Network.Parameter.CAddressRange) As Integer
         Dim intImageIndex As Integer = IMAGE_INDEX_NO_ENTRY
 
         Select Case objAddressRangeInfo.EditFlag

@@ -6,16 +6,16 @@ Namespace GUI.MdiChild.AdminSetting.Common.ErrorList
     ''' the resource code and detail text reported for it.
     ''' </summary>
     Public Class CErrorItem
-        Private myAdminType As CConst.TypeAdminSetting
+        Private myAdminType As Utility.CConst.TypeAdminSetting
         Private myItemIndex As Integer
         Private myResourceCode As String = ""
         Private myDetailMessage As String = ""
 
-        Public Property AdminType() As CConst.TypeAdminSetting
+        Public Property AdminType() As Utility.CConst.TypeAdminSetting
             Get
                 Return myAdminType
             End Get
-            Set(ByVal Value As CConst.TypeAdminSetting)
+            Set(ByVal Value As Utility.CConst.TypeAdminSetting)
                 myAdminType = Value
             End Set
         End Property
@@ -147,7 +147,7 @@ Namespace GUI.MdiChild.AdminSetting.Common.ErrorList
         ''' Looks up the first error for a setting and, unless intArrayPoint is -1, for one element
         ''' index of it. Returns True on a hit and fills both ByRef strings from that item.
         ''' </summary>
-        Public Function IsFoundError(ByVal enmAdminType As CConst.TypeAdminSetting, ByRef strResource As String, ByRef strDetailMessage As String, ByVal intArrayPoint As Integer) As Boolean
+        Public Function IsFoundError(ByVal enmAdminType As Utility.CConst.TypeAdminSetting, ByRef strResource As String, ByRef strDetailMessage As String, ByVal intArrayPoint As Integer) As Boolean
             Dim objResult As Boolean
             Dim objItem As CErrorItem
 
