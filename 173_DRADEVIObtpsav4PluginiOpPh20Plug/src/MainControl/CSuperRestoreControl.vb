@@ -1,6 +1,11 @@
+' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined: its load names it under GUI.Main.SuperRestore.
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 
+#If IT5PH42PLUGIN Then
+Namespace GUI.Main.SuperRestore
+#Else
 Namespace MainControl.SuperRestore
+#End If
     ''' <summary>
     ''' The step before the first load of a device whose management info asks for a super restore
     ''' (writing a saved file back to the device). Init finds and reads the saved file; Execute

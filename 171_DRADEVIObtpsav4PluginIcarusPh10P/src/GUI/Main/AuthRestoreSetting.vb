@@ -1,9 +1,14 @@
-' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined: its SdkLib and device data are V6.1.3.
+' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined: its SdkLib and device data are V6.1.3 (MfpData).
 #If IT5PH42PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.SdkLibV613.ComSequence
-Imports DataObjectV65 = DRADEVIO.bt.psa.v4.DataObjectV613
 #Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV65.ComSequence
+#End If
+
+#If IT5PH42PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#Else
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
 #End If
 
 Namespace GUI.Main
@@ -25,6 +30,6 @@ Namespace GUI.Main
         Public OpenApiErrorInfo As String = ""
         Public LogFilename As String = ""
         Public ManagementInfo As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
-        Public Device As DataObjectV65.CDevice
+        Public Device As MfpData.CDevice
     End Class
 End Namespace

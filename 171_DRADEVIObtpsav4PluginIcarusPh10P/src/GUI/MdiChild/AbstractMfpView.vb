@@ -1,7 +1,10 @@
-' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined: its device data is V6.1.3.
+' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined: its SdkLib and device data are V6.1.3 (MfpData).
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+
 #If IT5PH42PLUGIN Then
-Imports DataObjectV65 = DRADEVIO.bt.psa.v4.DataObjectV613
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#Else
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
 #End If
 
 Namespace GUI.MdiChild
@@ -13,7 +16,7 @@ Namespace GUI.MdiChild
         Inherits System.Windows.Forms.Form
 
         Protected m_DeviceManagementInfo As CDeviceManagementInfo
-        Protected m_DeviceInfo As DataObjectV65.CDevice
+        Protected m_DeviceInfo As MfpData.CDevice
         Protected m_ParameterInfo As CParameterInfo
 
         ''' <summary>
@@ -22,7 +25,7 @@ Namespace GUI.MdiChild
         Public Sub New()
         End Sub
 
-        Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As DataObjectV65.CDevice, ByVal _ParameterInfo As CParameterInfo)
+        Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As MfpData.CDevice, ByVal _ParameterInfo As CParameterInfo)
             m_DeviceManagementInfo = _DeviceManagementInfo
             m_DeviceInfo = _DeviceInfo
             m_ParameterInfo = _ParameterInfo

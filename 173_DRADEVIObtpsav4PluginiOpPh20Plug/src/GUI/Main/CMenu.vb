@@ -1,4 +1,12 @@
+' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined: its names and device data are V6.1.3's (MfpData).
 Imports DRADEVIO.bt.psa.v2.Plugin
+
+#If IT5PH42PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+Imports CiOpPh20PluginTypes = DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.GUI.CIT5Ph42PluginTypes
+#Else
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
+#End If
 
 Namespace GUI.Main
 
@@ -9,8 +17,8 @@ Namespace GUI.Main
         ''' </summary>
         Public Shared Function SetMenuEnabled(ByVal frmDeviceView As FDeviceView, _
                                               ByVal objCurrentFunction As CiOpPh20PluginTypes.FunctionTreeNodeType, _
-                                              ByVal objDeviceData As DataObjectV34.Device.CDeviceData, _
-                                              ByVal objDeviceDataB02 As DataObjectV34.Device.CDeviceData) As Boolean
+                                              ByVal objDeviceData As MfpData.Device.CDeviceData, _
+                                              ByVal objDeviceDataB02 As MfpData.Device.CDeviceData) As Boolean
             '常にEnabledはTrue
             With frmDeviceView
                 .mnuFile.Enabled = True
@@ -35,8 +43,8 @@ Namespace GUI.Main
         ''' </summary>
         Private Shared Function SetFileMenuEnabled(ByVal frmDeviceView As FDeviceView, _
                                                    ByVal objCurrentFunction As CiOpPh20PluginTypes.FunctionTreeNodeType, _
-                                                   ByVal objDeviceData As DataObjectV34.Device.CDeviceData, _
-                                                   ByVal objDeviceDataB02 As DataObjectV34.Device.CDeviceData) As Boolean
+                                                   ByVal objDeviceData As MfpData.Device.CDeviceData, _
+                                                   ByVal objDeviceDataB02 As MfpData.Device.CDeviceData) As Boolean
             Dim blnImortEnabled As Boolean
             Dim blnExortEnabled As Boolean
 
@@ -85,7 +93,7 @@ Namespace GUI.Main
         ''' </summary>
         Private Shared Function SetEditMenuEnabled(ByVal frmDeviceView As FDeviceView, _
                                                    ByVal objCurrentFunction As CiOpPh20PluginTypes.FunctionTreeNodeType, _
-                                                   ByVal objDeviceData As DataObjectV34.Device.CDeviceData) As Boolean
+                                                   ByVal objDeviceData As MfpData.Device.CDeviceData) As Boolean
             With frmDeviceView
 
                 Select Case objCurrentFunction
@@ -253,8 +261,8 @@ Namespace GUI.Main
         ''' </summary>
         Private Shared Sub SetImportExportMenuEnabled(ByVal frmDeviceView As FDeviceView, _
                                                      ByVal objCurrentFunction As CiOpPh20PluginTypes.FunctionTreeNodeType, _
-                                                     ByVal objDeviceData As DataObjectV34.Device.CDeviceData, _
-                                                     ByVal objDeviceDataB02 As DataObjectV34.Device.CDeviceData, _
+                                                     ByVal objDeviceData As MfpData.Device.CDeviceData, _
+                                                     ByVal objDeviceDataB02 As MfpData.Device.CDeviceData, _
                                                      ByRef blnImportEnabled As Boolean, _
                                                      ByRef blnExportEnabled As Boolean)
             Dim blnImport As Boolean
@@ -369,7 +377,7 @@ Namespace GUI.Main
         ''' error state of the track collection.
         ''' </summary>
         Private Shared Sub EnabledTrackImport(ByVal frmDeviceView As FDeviceView, _
-                                              ByVal objDeviceData As DataObjectV34.Device.CDeviceData, _
+                                              ByVal objDeviceData As MfpData.Device.CDeviceData, _
                                               ByRef blnImport As Boolean, _
                                               ByRef blnExport As Boolean, _
                                               ByRef blnLDAPImport As Boolean)
@@ -420,7 +428,7 @@ Namespace GUI.Main
         ''' This sets user file import and export from the user counts and states. In server auth
         ''' mode, import is then decided again from the server list.
         ''' </summary>
-        Private Shared Sub EnabledUserImport(ByVal objDeviceData As DataObjectV34.Device.CDeviceData, _
+        Private Shared Sub EnabledUserImport(ByVal objDeviceData As MfpData.Device.CDeviceData, _
                                               ByRef blnImport As Boolean, _
                                               ByRef blnExport As Boolean)
             Dim intIndex As Integer
@@ -496,7 +504,7 @@ Namespace GUI.Main
 
         End Sub
 
-        Private Shared Function IsAuthTypeServer(ByVal objDeviceData As DataObjectV34.Device.CDeviceData) As Boolean
+        Private Shared Function IsAuthTypeServer(ByVal objDeviceData As MfpData.Device.CDeviceData) As Boolean
             ' This is an exact string equality. "MiddleServer" and any other value return False.
             If (objDeviceData.Authentication.AuthSetting.AuthMode.AuthType = "Server") Then
                 Return True
@@ -506,7 +514,7 @@ Namespace GUI.Main
             End If
         End Function
 
-        Private Shared Sub EnabledAbbrImport(ByVal objDeviceData As DataObjectV34.Device.CDeviceData, _
+        Private Shared Sub EnabledAbbrImport(ByVal objDeviceData As MfpData.Device.CDeviceData, _
                                               ByRef blnImport As Boolean, _
                                               ByRef blnExport As Boolean)
             Dim intNewCount As Integer
@@ -544,8 +552,8 @@ Namespace GUI.Main
         ''' the general and box functions are loaded.
         ''' </summary>
         Private Shared Sub EnabledFileAllExport(ByVal frmDeviceView As FDeviceView, _
-                                               ByVal objDeviceData As DataObjectV34.Device.CDeviceData, _
-                                               ByVal objDeviceDataB02 As DataObjectV34.Device.CDeviceData, _
+                                               ByVal objDeviceData As MfpData.Device.CDeviceData, _
+                                               ByVal objDeviceDataB02 As MfpData.Device.CDeviceData, _
                                                ByRef blnExport As Boolean)
             ' Export All starts allowed, and each independent check can only clear it. Every
             ' helper runs, with no early exit. A single error or unsaved edit in address, auth,
@@ -596,6 +604,16 @@ Namespace GUI.Main
                 blnAll = False
             End If
 
+#If IT5PH42PLUGIN Then
+            ' IT5Ph42 checks the auth servers through CAuthSetting.
+            If Utility.CAuthSetting.IsErrorServerSetting(objDeviceData.Authentication.AuthSetting.AuthMode.ServerSetting) Then
+                blnAll = False
+            End If
+
+            If Utility.CAuthSetting.IsEditedServerSetting(objDeviceData.Authentication.AuthSetting.AuthMode.ServerSetting) Then
+                blnAll = False
+            End If
+#Else
             If Utility.CAuthServerSetting.IsError(objDeviceData.Authentication.AuthSetting.AuthMode.ServerSetting) Then
                 blnAll = False
             End If
@@ -603,6 +621,7 @@ Namespace GUI.Main
             If Utility.CAuthServerSetting.IsEdited(objDeviceData.Authentication.AuthSetting.AuthMode.ServerSetting) Then
                 blnAll = False
             End If
+#End If
 
             If Utility.CAuthSetting.IsError(objDeviceData.Authentication.AuthSetting) Then
                 blnAll = False
@@ -612,6 +631,8 @@ Namespace GUI.Main
                 blnAll = False
             End If
 
+#If Not IT5PH42PLUGIN Then
+            ' (IT5Ph42's prefix/suffix page is not joined: it has no CPrefixSuffix.)
             ' Prefix and suffix lists come from the scan part of the permanent settings. They are
             ' checked separately for error and edit.
             If Utility.CPrefixSuffix.IsPrefixError(objDeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList) Then
@@ -633,6 +654,7 @@ Namespace GUI.Main
                 ' サービスモードのスキャンからサフィックスが更新
                 blnAll = False
             End If
+#End If
 
             If Utility.CSubjectContent.IsContentError(objDeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList) Then
                 ' サービスモードのスキャンから本文設定がエラー
@@ -679,7 +701,7 @@ Namespace GUI.Main
         ''' </summary>
         Private Shared Function SetAuthRestoreEnabled(ByVal frmDeviceView As FDeviceView, _
                                                       ByVal objCurrentFunction As CiOpPh20PluginTypes.FunctionTreeNodeType, _
-                                                      ByVal objDeviceData As DataObjectV34.Device.CDeviceData) As Boolean
+                                                      ByVal objDeviceData As MfpData.Device.CDeviceData) As Boolean
             Dim intTemp As Integer
             With frmDeviceView
 

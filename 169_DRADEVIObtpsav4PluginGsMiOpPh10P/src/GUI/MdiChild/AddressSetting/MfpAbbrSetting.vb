@@ -1,6 +1,21 @@
+' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined: its names and device data are V6.1.3's (MfpData).
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+#If IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common
+#End If
+#If IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
+#End If
+
+#If IT5PH42PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#Else
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV345
+#End If
 
 Namespace GUI.MdiChild.AddressSetting
     ''' <summary>
@@ -19,7 +34,7 @@ Namespace GUI.MdiChild.AddressSetting
         Friend WithEvents btnEdit_AcsD As New Button With {.Name = "btnEdit_AcsD", .Left = 8, .Top = 6, .Width = 100}
         Friend WithEvents btnDelete_Acs As New Button With {.Name = "btnDelete_Acs", .Left = 116, .Top = 6, .Width = 100}
 
-        Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As DataObjectV345.CDevice, ByVal _ParameterInfo As CParameterInfo)
+        Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As MfpData.CDevice, ByVal _ParameterInfo As CParameterInfo)
             MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)
             pnlTitle.Controls.AddRange(New Control() {lblTitle, lblDialItemCount})
             pnlButton.Controls.AddRange(New Control() {btnEdit_AcsD, btnDelete_Acs})
@@ -29,7 +44,7 @@ Namespace GUI.MdiChild.AddressSetting
             DispListView()
         End Sub
 
-        Private ReadOnly Property AbbrCollection() As DataObjectV345.Device.Address.CAbbrCollection
+        Private ReadOnly Property AbbrCollection() As MfpData.Device.Address.CAbbrCollection
             Get
                 Return m_DeviceInfo.DeviceData.Address.AbbrCollection
             End Get
@@ -42,7 +57,7 @@ Namespace GUI.MdiChild.AddressSetting
             lstAbbr.BeginUpdate()
             lstAbbr.Items.Clear()
             For i As Integer = 0 To AbbrCollection.Count - 1
-                Dim objAbbr As DataObjectV345.Device.Address.CAbbr = AbbrCollection(i)
+                Dim objAbbr As MfpData.Device.Address.CAbbr = AbbrCollection(i)
                 If objAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered OrElse objAbbr.EditFlag = CEnumDefine.EEditFlag.Deleted Then Continue For
                 Dim item As New ListViewItem(m_ParameterInfo.GetStatusMessage(objAbbr.EditFlag)) With {.Tag = i}
                 item.SubItems.Add(objAbbr.AbbrNo)

@@ -1,5 +1,16 @@
+' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined: its names and device data are V6.1.3's (MfpData).
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+#If IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
+#End If
+
+#If IT5PH42PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#Else
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV345
+#End If
 
 Namespace GUI.MdiChild.AddressSetting
     ''' <summary>
@@ -21,7 +32,7 @@ Namespace GUI.MdiChild.AddressSetting
         Friend lblErrorGroup As New Label With {.Left = 320, .Top = 56, .AutoSize = True}
         Friend lblErrorProgram As New Label With {.Left = 320, .Top = 88, .AutoSize = True}
 
-        Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As DataObjectV345.CDevice, ByVal _ParameterInfo As CParameterInfo)
+        Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As MfpData.CDevice, ByVal _ParameterInfo As CParameterInfo)
             MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)
             grpMain.Name = "grpMain"
             For Each lbl As Label In New Label() {lblTitleAbbr, lblTitleGroup, lblTitleProgram, lblEntryAbbr, lblEntryGroup, lblEntryProgram, lblErrorAbbr, lblErrorGroup, lblErrorProgram}
@@ -40,11 +51,11 @@ Namespace GUI.MdiChild.AddressSetting
             Dim intEntry, intEmpty, intError As Integer
             With m_DeviceInfo.DeviceData.Address
                 Utility.CAbbr.DataCount(.AbbrCollection, intEntry, intEmpty, intError)
-                ShowCount(lblEntryAbbr, lblErrorAbbr, intEntry, .AbbrCollection.Cast(Of DataObjectV345.Device.Address.CAbbr).Count(Function(x) x.IsError()))
+                ShowCount(lblEntryAbbr, lblErrorAbbr, intEntry, .AbbrCollection.Cast(Of MfpData.Device.Address.CAbbr).Count(Function(x) x.IsError()))
                 Utility.CGroupAbbr.DataCount(.GroupAbbrCollection, intEntry, intEmpty, intError)
-                ShowCount(lblEntryGroup, lblErrorGroup, intEntry, .GroupAbbrCollection.Cast(Of DataObjectV345.Device.Address.CGroupAbbr).Count(Function(x) x.IsError()))
+                ShowCount(lblEntryGroup, lblErrorGroup, intEntry, .GroupAbbrCollection.Cast(Of MfpData.Device.Address.CGroupAbbr).Count(Function(x) x.IsError()))
                 Utility.CProgramKey.DataCount(.ProgramKeyCollection, intEntry, intEmpty, intError)
-                ShowCount(lblEntryProgram, lblErrorProgram, intEntry, .ProgramKeyCollection.Cast(Of DataObjectV345.Device.Address.CProgramKey).Count(Function(x) x.IsError()))
+                ShowCount(lblEntryProgram, lblErrorProgram, intEntry, .ProgramKeyCollection.Cast(Of MfpData.Device.Address.CProgramKey).Count(Function(x) x.IsError()))
             End With
         End Sub
 

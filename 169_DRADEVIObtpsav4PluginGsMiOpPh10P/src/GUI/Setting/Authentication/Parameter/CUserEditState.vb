@@ -1,5 +1,14 @@
+' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined, for CUserEditState alone: its device data is V6.1.3's (MfpData).
+#If IT5PH42PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#Else
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV345
+#End If
+
 Namespace GUI.Setting.Authentication.Parameter
 	
+#If Not IT5PH42PLUGIN Then
+	' (IT5Ph42 holds these classes in its CWindowInfo.vb.)
 	''' <summary>
 	''' Holds the compare and copy state for the reference level and the 20 reference groups of one
 	''' multi-entry edit. Each sub-field keeps its own equality and check state.
@@ -105,7 +114,7 @@ Namespace GUI.Setting.Authentication.Parameter
 		' 機能　　　　：　チェックフラグによる各パラメータの値を変更する
 		' 備考　　　　：　
 		'--------------------------------------------------------------------------------
-		Public Sub Compare(ByRef objEdit As DataObjectV345.Device.UserAuth.Parameter.CUserReferLicence, ByVal objList As DataObjectV345.Device.UserAuth.Parameter.CUserReferLicence)
+		Public Sub Compare(ByRef objEdit As MfpData.Device.UserAuth.Parameter.CUserReferLicence, ByVal objList As MfpData.Device.UserAuth.Parameter.CUserReferLicence)
 
 			Dim i As Integer
 			
@@ -132,7 +141,7 @@ Namespace GUI.Setting.Authentication.Parameter
 		' 機能　　　　：　チェックフラグによる各パラメータの値を変更する
 		' 備考　　　　：　
 		'--------------------------------------------------------------------------------
-		Public Sub Move(ByRef objEdit As DataObjectV345.Device.UserAuth.Parameter.CUserReferLicence, ByVal objList As DataObjectV345.Device.UserAuth.Parameter.CUserReferLicence)
+		Public Sub Move(ByRef objEdit As MfpData.Device.UserAuth.Parameter.CUserReferLicence, ByVal objList As MfpData.Device.UserAuth.Parameter.CUserReferLicence)
 
 			Dim i As Integer
 			
@@ -156,6 +165,8 @@ Namespace GUI.Setting.Authentication.Parameter
 #End Region
 
 	End Class
+
+#End If
 
 	''' <summary>
 	''' Holds one compare and copy state object per editable field of a user entry. All of them are
@@ -335,6 +346,8 @@ Namespace GUI.Setting.Authentication.Parameter
 
 	End Class
 	
+#If Not IT5PH42PLUGIN Then
+	' (IT5Ph42 holds these classes in its CWindowInfo.vb.)
 	''' <summary>
 	''' This is the same idea as CUserEditState, reduced to the fields a track entry carries.
 	''' </summary>
@@ -584,7 +597,7 @@ Namespace GUI.Setting.Authentication.Parameter
 		' 機能　　　　：　チェックフラグによる各パラメータの値を変更する
 		' 備考　　　　：　
 		'--------------------------------------------------------------------------------
-		Public Sub Compare(ByRef objEdit As DataObjectV345.Device.UserAuth.Parameter.CTrackSetting, ByVal objList As DataObjectV345.Device.UserAuth.Parameter.CTrackSetting, ByRef blnEdit As Boolean, ByVal blnList As Boolean)
+		Public Sub Compare(ByRef objEdit As MfpData.Device.UserAuth.Parameter.CTrackSetting, ByVal objList As MfpData.Device.UserAuth.Parameter.CTrackSetting, ByRef blnEdit As Boolean, ByVal blnList As Boolean)
 			
 			' Each limit compares its on/off flag and its value as one pair from the edit entry
 			' and the list entry.
@@ -605,7 +618,7 @@ Namespace GUI.Setting.Authentication.Parameter
 		' 機能　　　　：　チェックフラグによる各パラメータの値を変更する
 		' 備考　　　　：　
 		'--------------------------------------------------------------------------------
-		Public Sub Compare(ByRef objEdit As DataObjectV345.Device.UserAuth.Parameter.CAuthUserSetting, ByVal objList As DataObjectV345.Device.UserAuth.Parameter.CAuthUserSetting, ByRef blnEdit As Boolean, ByVal blnList As Boolean)
+		Public Sub Compare(ByRef objEdit As MfpData.Device.UserAuth.Parameter.CAuthUserSetting, ByVal objList As MfpData.Device.UserAuth.Parameter.CAuthUserSetting, ByRef blnEdit As Boolean, ByVal blnList As Boolean)
 			
 			' This body matches the CTrackSetting overload. Only the entry type differs, so the
 			' two should change together.
@@ -624,7 +637,7 @@ Namespace GUI.Setting.Authentication.Parameter
 		' 機能　　　　：　チェックフラグによる各パラメータの値を変更する
 		' 備考　　　　：　
 		'--------------------------------------------------------------------------------
-		Public Sub Move(ByRef objEdit As DataObjectV345.Device.UserAuth.Parameter.CTrackSetting, ByVal objList As DataObjectV345.Device.UserAuth.Parameter.CTrackSetting, ByRef blnEdit As Boolean, ByRef blnList As Boolean)
+		Public Sub Move(ByRef objEdit As MfpData.Device.UserAuth.Parameter.CTrackSetting, ByVal objList As MfpData.Device.UserAuth.Parameter.CTrackSetting, ByRef blnEdit As Boolean, ByRef blnList As Boolean)
 			
 			' The three limits are copied as a group, only when ExecuteLimitSetting is set. Their
 			' individual check states decide the rest.
@@ -650,7 +663,7 @@ Namespace GUI.Setting.Authentication.Parameter
 		' 機能　　　　：　チェックフラグによる各パラメータの値を変更する
 		' 備考　　　　：　
 		'--------------------------------------------------------------------------------
-		Public Sub Move(ByRef objEdit As DataObjectV345.Device.UserAuth.Parameter.CAuthUserSetting, ByVal objList As DataObjectV345.Device.UserAuth.Parameter.CAuthUserSetting, ByRef blnEdit As Boolean, ByRef blnList As Boolean)
+		Public Sub Move(ByRef objEdit As MfpData.Device.UserAuth.Parameter.CAuthUserSetting, ByVal objList As MfpData.Device.UserAuth.Parameter.CAuthUserSetting, ByRef blnEdit As Boolean, ByRef blnList As Boolean)
 			
 			' As in the CTrackSetting overload, nothing is written unless the matching Execute
 			' flag is True.
@@ -670,5 +683,7 @@ Namespace GUI.Setting.Authentication.Parameter
 #End Region
 
 	End Class
+
+#End If
 
 End Namespace

@@ -1,4 +1,15 @@
+' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined: its names and device data are V6.1.3's (MfpData).
+#If IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
+#End If
+
+#If IT5PH42PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#Else
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV345
+#End If
 
 Namespace GUI.Setting.Authentication.User
     ''' <summary>
@@ -15,16 +26,16 @@ Namespace GUI.Setting.Authentication.User
         Friend txtPassword As New TextBox With {.Name = "txtPassword", .Left = 140, .Top = 44, .Width = 220, .UseSystemPasswordChar = True}
         Friend WithEvents btnOK_Acs As New Button With {.Name = "btnOK_Acs", .Left = 180, .Top = 84, .Width = 88}
         Friend btnCancel_Acs As New Button With {.Name = "btnCancel_Acs", .Left = 276, .Top = 84, .Width = 88, .DialogResult = DialogResult.Cancel}
-        Private myEditUserInfo As DataObjectV345.Device.UserAuth.CUserInfo
+        Private myEditUserInfo As MfpData.Device.UserAuth.CUserInfo
         Private mySingle As Boolean
 
         Public Property ListIndex() As Integer
-        Public Property TrackInfoCollection() As DataObjectV345.Device.UserAuth.CTrackInfoCollection
-        Public Property OriginalUserInfo() As DataObjectV345.Device.UserAuth.CUserInfo
+        Public Property TrackInfoCollection() As MfpData.Device.UserAuth.CTrackInfoCollection
+        Public Property OriginalUserInfo() As MfpData.Device.UserAuth.CUserInfo
         Public Property UserBoxCount() As Integer
         Public Property EditState() As Parameter.CUserEditState
 
-        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV345.CDevice, ByVal _Single As Boolean)
+        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As MfpData.CDevice, ByVal _Single As Boolean)
             mySingle = _Single
             Me.Name = "FEdit"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
@@ -36,11 +47,11 @@ Namespace GUI.Setting.Authentication.User
             CFormUtility.SetControlStyle(Me, ToolTip1)
         End Sub
 
-        Public Property EditUserInfo() As DataObjectV345.Device.UserAuth.CUserInfo
+        Public Property EditUserInfo() As MfpData.Device.UserAuth.CUserInfo
             Get
                 Return myEditUserInfo
             End Get
-            Set(ByVal value As DataObjectV345.Device.UserAuth.CUserInfo)
+            Set(ByVal value As MfpData.Device.UserAuth.CUserInfo)
                 myEditUserInfo = value
                 txtUserName.Text = value.AuthUserSetting.UserName
                 txtPassword.Text = value.AuthUserSetting.Password
