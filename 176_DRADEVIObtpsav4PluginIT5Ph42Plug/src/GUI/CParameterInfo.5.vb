@@ -15,14 +15,14 @@ Partial Public Class CParameterInfo
 
     Public Function GetStatusMessage(ByVal objEditFlag As EEditFlag) As String
         Select Case objEditFlag
-            Case EEditFlag.Add
+            Case EEditFlag.Appended
                 Return myEditModeString(0)
-            Case EEditFlag.Change
+            Case EEditFlag.Modified
                 Return myEditModeString(1)
-            Case EEditFlag.Copy
+            Case EEditFlag.Deleted
                 Return myEditModeString(2)
-            ' None and any flag value not listed produce no status text.
-            Case EEditFlag.None
+            ' NotRegistered and any flag value not listed produce no status text.
+            Case EEditFlag.NotRegistered
                 Return String.Empty
             ' Raw flag values 3, 5, 6 and 7 are matched by number. Flag 3 reads entry 4, so entry
             ' 3 is never read here and the array needs at least eight entries.

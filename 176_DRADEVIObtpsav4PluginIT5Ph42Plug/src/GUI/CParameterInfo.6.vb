@@ -621,7 +621,7 @@ Partial Public Class CParameterInfo
 
         ' The refresh runs only while this view is open.
         If Not myAbstractMfpView(TreeItem_AuthLdapCardInformationWriteSetting) Is Nothing Then
-            CType(myAbstractMfpView(TreeItem_AuthLdapCardInformationWriteSetting), MdiChild.AuthSetting.MfpAuthLdapCardInformationWriteSetting).Refrash()
+            CallByName(myAbstractMfpView(TreeItem_AuthLdapCardInformationWriteSetting), "Refrash", CallType.Method)
         End If
     End Sub
 
@@ -664,7 +664,7 @@ Partial Public Class CParameterInfo
         ' The VLAN address view is refreshed on every call. The VLAN user list below refreshes
         ' only on request, as the user list above does.
         If Not myAbstractMfpView(TreeItem_AddressInfoVLAN) Is Nothing Then
-            CType(myAbstractMfpView(TreeItem_AddressInfoVLAN), MdiChild.AddressSettingVLAN.MfpAddressInfoVLAN).DispData()
+            CallByName(myAbstractMfpView(TreeItem_AddressInfoVLAN), "DispData", CallType.Method)
         End If
 
         If blnUpdateUserList Then
@@ -676,7 +676,7 @@ Partial Public Class CParameterInfo
         ' The box list is refreshed only when the caller asks for it and its view is open.
         If blnUpdateUserBoxList Then
             If Not myAbstractMfpView(TreeItem_BoxList) Is Nothing Then
-                CType(myAbstractMfpView(TreeItem_BoxList), MdiChild.BoxInfo.MfpBoxList).DispListView()
+                CallByName(myAbstractMfpView(TreeItem_BoxList), "DispListView", CallType.Method)
             End If
         End If
 
@@ -685,7 +685,7 @@ Partial Public Class CParameterInfo
         If myDeviceManagementInfo.LoadConfigList.Item(EFunction.Admin).DoLoad = True Then
             UpdateAdminTree(enmEditFlag, objDevice)
         Else
-            enmEditFlag = EEditFlag.Normal
+            enmEditFlag = EEditFlag.Registered
         End If
 
         myFDeviceView.SetMenuEnabled()
@@ -720,7 +720,7 @@ Partial Public Class CParameterInfo
         If myDeviceManagementInfo.LoadConfigList.Item(EFunction.Admin).DoLoad = True Then
             UpdateAdminTree(enmEditFlag, objDevice)
         Else
-            enmEditFlag = EEditFlag.Normal
+            enmEditFlag = EEditFlag.Registered
         End If
 
         myFDeviceView.SetMenuEnabled()
@@ -765,7 +765,7 @@ Partial Public Class CParameterInfo
         ' error only for an erroring child, and a normal parent takes the child's state.
         For i = 0 To UBound(FunctionValueArray)
             ' Hidden nodes neither pass their state upward nor get their text set.
-            If enmEditFlag(i) <> EEditFlag.NotDisplay Then      '表示しないノード以外に対して
+            If enmEditFlag(i) <> EEditFlag.NotRegistered Then      '表示しないノード以外に対して
                 If Not FunctionNodeArray(i) Is Nothing Then    'iのノードが存在しているかチェック
                     SubNode = FunctionNodeArray(i).Parent
                     While Not SubNode Is Nothing
@@ -777,19 +777,19 @@ Partial Public Class CParameterInfo
                                 Case EEditFlag.OnError
                                     '自分のノードがエラーならできない'
 
-                                Case EEditFlag.Edited
+                                Case EEditFlag.Modified
                                     If enmEditFlag(i) = EEditFlag.OnError Then
                                         enmEditFlag(SubIndex) = EEditFlag.OnError
                                     End If
 
-                                Case EEditFlag.Normal
+                                Case EEditFlag.Registered
                                     '正常の場合'
                                     Select Case enmEditFlag(i)
-                                        Case EEditFlag.Normal       '設定変更無し'
+                                        Case EEditFlag.Registered       '設定変更無し'
                                             'そのままにしておく'
 
-                                        Case EEditFlag.Edited       '設定された'
-                                            enmEditFlag(SubIndex) = EEditFlag.Edited
+                                        Case EEditFlag.Modified       '設定された'
+                                            enmEditFlag(SubIndex) = EEditFlag.Modified
 
                                         Case EEditFlag.OnError      'エラー
                                             enmEditFlag(SubIndex) = EEditFlag.OnError
@@ -811,12 +811,12 @@ Partial Public Class CParameterInfo
 
 
         For i = 0 To UBound(FunctionValueArray)     'すべてのノードに対して'
-            If enmEditFlag(i) <> EEditFlag.NotDisplay Then     '表示するノードだったら'
+            If enmEditFlag(i) <> EEditFlag.NotRegistered Then     '表示するノードだったら'
                 Select Case enmEditFlag(i)                      'ノードの状態を判断する'
-                    Case EEditFlag.Normal
+                    Case EEditFlag.Registered
                         SetNodeText(NodeType.Normal, i)
 
-                    Case EEditFlag.Edited
+                    Case EEditFlag.Modified
                         SetNodeText(NodeType.Edited, i)
 
                     Case EEditFlag.OnError
@@ -835,15 +835,15 @@ Partial Public Class CParameterInfo
         ' The summary views are reviewed only after the node texts are set, and only when their
         ' window is open.
         If Not myAbstractMfpView(TreeItem_PowerManageRoot) Is Nothing Then
-            CType(myAbstractMfpView(TreeItem_PowerManageRoot), MdiChild.AdminSetting.MfpPawerManageInfo).ReviewSubItem()
+            CallByName(myAbstractMfpView(TreeItem_PowerManageRoot), "ReviewSubItem", CallType.Method)
         End If
 
         If Not myAbstractMfpView(TreeItem_IpFilterRoot) Is Nothing Then
-            CType(myAbstractMfpView(TreeItem_IpFilterRoot), MdiChild.AdminSetting.Network.MfpIPFilteringInfo).ReviewSubItem()
+            CallByName(myAbstractMfpView(TreeItem_IpFilterRoot), "ReviewSubItem", CallType.Method)
         End If
 
         If Not myAbstractMfpView(TreeItem_Ipv6FilterRoot) Is Nothing Then
-            CType(myAbstractMfpView(TreeItem_Ipv6FilterRoot), MdiChild.AdminSetting.Network.MfpIPv6FilteringInfo).ReviewSubItem()
+            CallByName(myAbstractMfpView(TreeItem_Ipv6FilterRoot), "ReviewSubItem", CallType.Method)
         End If
 
     End Sub
