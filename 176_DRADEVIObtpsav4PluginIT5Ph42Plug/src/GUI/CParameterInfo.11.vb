@@ -12,51 +12,51 @@ Namespace GUI
 
         ''' <summary>
         ''' Decides from the simple authentication mode whether authentication settings apply.
-        ''' CustomSetting4 returns False here but True in DoAuthSetting_MideVan, so change the two
+        ''' MiddleServer returns False here but True in DoAuthSetting_MideVan, so change the two
         ''' tables together.
         ''' </summary>
         Public Function DoAuthSetting(ByVal objAuthSetting As DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting, ByVal objAuthMode As DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.Parameter.CAuthMode) As Boolean
 
             Select Case objAuthSetting.SimpleAuthenticateMode_MideVan
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SystemAdminOnly
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None
                     Return False
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ControlOnly
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth
                     Return True
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CustomSetting1
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                     Return True
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CustomSetting2
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
                     Return True
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CustomSetting3
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                     Return True
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CustomSetting4
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                     Return False
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.StandardSetting3
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server
                     Return True
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.StandardSetting4
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                     Return True
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.StandardSetting8
-
-                    Return True
-
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.StandardSetting10
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer
 
                     Return True
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ProgramKeySetting
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
+
                     Return True
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TitleSetting
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                     Return True
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TextSetting
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
+                    Return True
+
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ErrorMode
                     Return False
 
                 ' Any mode not listed, including one added to the enum later, returns True.
@@ -67,50 +67,50 @@ Namespace GUI
         End Function
 
         ''' <summary>
-        ''' Differs from DoAuthSetting in two places. CustomSetting4 returns True here, and a mode
+        ''' Differs from DoAuthSetting in two places. MiddleServer returns True here, and a mode
         ''' not listed below is decided by objAuthMode.AuthType instead of always returning True.
         ''' </summary>
         Public Function DoAuthSetting_MideVan(ByVal objAuthSetting As DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting, ByVal objAuthMode As DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.Parameter.CAuthMode) As Boolean
 
             Select Case objAuthSetting.SimpleAuthenticateMode_MideVan
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SystemAdminOnly
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None
                     Return False
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ControlOnly
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth
                     Return True
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CustomSetting1
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                     Return True
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CustomSetting2
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
                     Return True
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CustomSetting3
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                     Return True
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CustomSetting4
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                     Return True
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.StandardSetting3
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server
                     Return True
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.StandardSetting4
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                     Return True
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.StandardSetting8
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer
 
                     Return True
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.StandardSetting10
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                     Return True
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ProgramKeySetting
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                     Return True
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TitleSetting
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                     Return True
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TextSetting
+                Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ErrorMode
                     Return False
 
                 Case Else

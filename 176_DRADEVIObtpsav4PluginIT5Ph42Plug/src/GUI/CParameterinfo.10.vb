@@ -152,9 +152,9 @@ Namespace GUI
         End Function
 
         Public Function IsTrackTypePassword(ByVal objDeviceInfo As CDevice) As Boolean
-            ' Only eTrackPasswordOnly counts. eTrackAccount and eUserAuthAndTrack give False.
+            ' Only TrackPasswordOnly counts. TrackAccount and UserAuthAndTrack give False.
             ' There is no Try, so a missing object throws to the caller.
-            If objDeviceInfo.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.eTrackPasswordOnly Then
+            If objDeviceInfo.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
                 Return True
             Else
                 Return False
@@ -295,23 +295,23 @@ Namespace GUI
             Dim strReturnValue As String = ""
 
             Select Case objAuthSetting.SimpleAuthenticateMode
-                Case CAuthSetting.EAuthModeSimple.eNone
+                Case CAuthSetting.EAuthModeSimple.None
                     ' なし
                     strReturnValue = CResource.GetResource("AuthModeSimple_None", "", "")
-                Case CAuthSetting.EAuthModeSimple.eTrackAccount
+                Case CAuthSetting.EAuthModeSimple.TrackAccount
                     ' 部門管理
                     strReturnValue = CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
-                Case CAuthSetting.EAuthModeSimple.eTrackPasswordOnly
+                Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     ' 番号認証(パスワード入力)
                     strReturnValue = CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
-                Case CAuthSetting.EAuthModeSimple.eUserAuth
+                Case CAuthSetting.EAuthModeSimple.UserAuth
                     ' ユーザー認証
                     strReturnValue = CResource.GetResource("AuthModeSimple_UserAuth", "", "")
-                Case CAuthSetting.EAuthModeSimple.eUserAuthAndTrack
+                Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     ' ユーザー認証 及び 部門管理
                     strReturnValue = CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-                ' eManual and unknown modes yield an empty label rather than a resource text.
-                Case CAuthSetting.EAuthModeSimple.eManual
+                ' MiddleServer and unknown modes yield an empty label rather than a resource text.
+                Case CAuthSetting.EAuthModeSimple.MiddleServer
                     'ただしいAuthenticateModeの値が取れなかった
                     strReturnValue = ""
                 Case Else
@@ -325,27 +325,27 @@ Namespace GUI
             Dim strReturnValue As String = ""
 
             Select Case objAuthSetting.SimpleAuthenticateMode_MideVan
-                Case CAuthSetting.EAuthModeSimple_MideVan.eNone
+                Case CAuthSetting.EAuthModeSimple_MideVan.None
                     ' なし
                     strReturnValue = CResource.GetResource("AuthModeSimple_None", "", "")
-                Case CAuthSetting.EAuthModeSimple_MideVan.eTrackAccount
+                Case CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
                     ' 部門管理
                     strReturnValue = CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
-                Case CAuthSetting.EAuthModeSimple_MideVan.eTrackPasswordOnly
+                Case CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                     ' 番号認証(パスワード入力)
                     strReturnValue = CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
                 ' All ID-less variants share the two plain user-auth labels.
-                ' eUserAuthIDLessDisplayLoginAndPostServerName is grouped with the track label in
+                ' UserAuthAndTrackAndServer is grouped with the track label in
                 ' the next case, not here.
-                Case CAuthSetting.EAuthModeSimple_MideVan.eUserAuth, CAuthSetting.EAuthModeSimple_MideVan.eUserAuthIDLessMscan, CAuthSetting.EAuthModeSimple_MideVan.eUserAuthIDLessDisplayLogin, CAuthSetting.EAuthModeSimple_MideVan.eUserAuthIDLessPostServerName
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuth, CAuthSetting.EAuthModeSimple_MideVan.Server, CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer, CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                     ' ユーザー認証
                     strReturnValue = CResource.GetResource("AuthModeSimple_UserAuth", "", "")
-                Case CAuthSetting.EAuthModeSimple_MideVan.eUserAuthAndTrack, CAuthSetting.EAuthModeSimple_MideVan.eUserAuthAndTrackIDLessMscan, CAuthSetting.EAuthModeSimple_MideVan.eUserAuthIDLessDisplayLoginAndPostServerName, CAuthSetting.EAuthModeSimple_MideVan.eUserAuthAndTrackIDLessPostServerName
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer, CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer, CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                     ' ユーザー認証 及び 部門管理
                     strReturnValue = CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-                ' eManual and unknown values yield an empty string, so callers must handle a blank
+                ' MiddleServer and unknown values yield an empty string, so callers must handle a blank
                 ' label.
-                Case CAuthSetting.EAuthModeSimple_MideVan.eManual
+                Case CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                     'ただしいAuthenticateModeの値が取れなかった
                     strReturnValue = ""
                 Case Else
@@ -377,22 +377,22 @@ Namespace GUI
         End Function
 
         ''' <summary>
-        ''' Only the two user-auth modes show user settings. eManual and unlisted values give False.
+        ''' Only the two user-auth modes show user settings. MiddleServer and unlisted values give False.
         ''' </summary>
         Public Function DoUserSetting(ByVal objAuthSetting As CAuthSetting) As Boolean
 
             Select Case objAuthSetting.SimpleAuthenticateMode
-                Case CAuthSetting.EAuthModeSimple.eNone
+                Case CAuthSetting.EAuthModeSimple.None
                     Return False
-                Case CAuthSetting.EAuthModeSimple.eTrackAccount
+                Case CAuthSetting.EAuthModeSimple.TrackAccount
                     Return False
-                Case CAuthSetting.EAuthModeSimple.eTrackPasswordOnly
+                Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return False
-                Case CAuthSetting.EAuthModeSimple.eUserAuth
+                Case CAuthSetting.EAuthModeSimple.UserAuth
                     Return True
-                Case CAuthSetting.EAuthModeSimple.eUserAuthAndTrack
+                Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
-                Case CAuthSetting.EAuthModeSimple.eManual
+                Case CAuthSetting.EAuthModeSimple.MiddleServer
                     Return False
                 Case Else
                     Return False
@@ -402,34 +402,34 @@ Namespace GUI
 
         ''' <summary>
         ''' Every user-auth variant, including all ID-less ones, shows user settings. Track-only
-        ''' modes, eNone and eManual do not.
+        ''' modes, None and MiddleServer do not.
         ''' </summary>
         Public Function DoUserSetting_MideVan(ByVal objAuthSetting As CAuthSetting) As Boolean
 
             Select Case objAuthSetting.SimpleAuthenticateMode_MideVan
-                Case CAuthSetting.EAuthModeSimple_MideVan.eNone
+                Case CAuthSetting.EAuthModeSimple_MideVan.None
                     Return False
-                Case CAuthSetting.EAuthModeSimple_MideVan.eTrackAccount
+                Case CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
                     Return False
-                Case CAuthSetting.EAuthModeSimple_MideVan.eTrackPasswordOnly
+                Case CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                     Return False
-                Case CAuthSetting.EAuthModeSimple_MideVan.eUserAuth
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuth
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.eUserAuthAndTrack
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.eUserAuthIDLessMscan
+                Case CAuthSetting.EAuthModeSimple_MideVan.Server
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.eUserAuthAndTrackIDLessMscan
+                Case CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.eUserAuthIDLessDisplayLogin
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.eUserAuthIDLessDisplayLoginAndPostServerName
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.eUserAuthIDLessPostServerName
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.eUserAuthAndTrackIDLessPostServerName
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.eManual
+                Case CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                     Return False
                 Case Else
                     Return False
@@ -490,23 +490,23 @@ Namespace GUI
         End Function
 
         ''' <summary>
-        ''' Any mode that includes tracking gives True. eUserAuth alone, eNone and eManual give
+        ''' Any mode that includes tracking gives True. UserAuth alone, None and MiddleServer give
         ''' False.
         ''' </summary>
         Public Function DoTrackSetting(ByVal objAuthSetting As CAuthSetting) As Boolean
 
             Select Case objAuthSetting.SimpleAuthenticateMode
-                Case CAuthSetting.EAuthModeSimple.eNone
+                Case CAuthSetting.EAuthModeSimple.None
                     Return False
-                Case CAuthSetting.EAuthModeSimple.eTrackAccount
+                Case CAuthSetting.EAuthModeSimple.TrackAccount
                     Return True
-                Case CAuthSetting.EAuthModeSimple.eTrackPasswordOnly
+                Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return True
-                Case CAuthSetting.EAuthModeSimple.eUserAuth
+                Case CAuthSetting.EAuthModeSimple.UserAuth
                     Return False
-                Case CAuthSetting.EAuthModeSimple.eUserAuthAndTrack
+                Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
-                Case CAuthSetting.EAuthModeSimple.eManual
+                Case CAuthSetting.EAuthModeSimple.MiddleServer
                     Return False
                 Case Else
                     Return False
@@ -516,29 +516,29 @@ Namespace GUI
 
         ''' <summary>
         ''' Keep these True cases in step with the UserAuthAndTrack label in
-        ''' GetAuthModeDisplayExpression_MideVan. eUserAuthIDLessMscan, eUserAuthIDLessDisplayLogin
-        ''' and eUserAuthIDLessPostServerName reach Case Else and give False.
+        ''' GetAuthModeDisplayExpression_MideVan. Server, UserAuthAndServer
+        ''' and UserAuthAndExtServer reach Case Else and give False.
         ''' </summary>
         Public Function DoTrackSetting_MideVan(ByVal objAuthSetting As CAuthSetting) As Boolean
 
             Select Case objAuthSetting.SimpleAuthenticateMode_MideVan
-                Case CAuthSetting.EAuthModeSimple_MideVan.eNone
+                Case CAuthSetting.EAuthModeSimple_MideVan.None
                     Return False
-                Case CAuthSetting.EAuthModeSimple_MideVan.eTrackAccount
+                Case CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.eTrackPasswordOnly
+                Case CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.eUserAuth
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuth
                     Return False
-                Case CAuthSetting.EAuthModeSimple_MideVan.eUserAuthAndTrack
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.eUserAuthAndTrackIDLessMscan
+                Case CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.eUserAuthAndTrackIDLessPostServerName
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.eUserAuthIDLessDisplayLoginAndPostServerName
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                     Return True
-                Case CAuthSetting.EAuthModeSimple_MideVan.eManual
+                Case CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                     Return False
                 Case Else
                     Return False
