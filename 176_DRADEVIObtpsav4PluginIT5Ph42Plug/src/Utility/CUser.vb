@@ -72,7 +72,7 @@ Namespace Utility
         ''' <returns></returns>
         ''' <remarks></remarks>
         Public Shared Function Validator(ByRef objUserInfo As CUserInfo, objSecurity As CSecurity _
-                                        , objAuthSetting As CAuthSetting _
+                                        , objAuthSetting As DataObjectV613.Device.UserAuth.CAuthSetting _
                                         , intListIndex As Integer _
                                         , objUserCollection As CUserInfoCollection _
                                         , objTrackCollection As CTrackInfoCollection _
@@ -87,7 +87,7 @@ Namespace Utility
             '簡易PW必須チェック
             If Validater.Execute(objUserInfo.AuthUserSetting) = False Then
                 '簡易PW未入力
-                objUserInfo.EditFlag = CEnumDefine.EEditFlag.Error
+                objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Error
                 ' Validater.Execute leaves its status and format pattern in Validater, and
                 ' ToResource turns them into the resource key handed back. Because
                 ' strErrorResource was cleared on entry, a passing row always returns an empty
@@ -109,7 +109,7 @@ Namespace Utility
                 If "ICCardAuthPINCodeAuth".Equals(objDeviceInfo.CardAuthSetting.CardActionSetting) Then
                     If objUserInfo.AuthUserSetting.PINCode.Equals("") OrElse objUserInfo.AuthUserSetting.PINCode.Equals(String.Empty) OrElse objUserInfo.AuthUserSetting.PINCode = Nothing Then
                         '簡易PW未入力
-                        objUserInfo.EditFlag = CEnumDefine.EEditFlag.Error
+                        objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Error
                         Validater.ErrorStatus = Fixed.ERR_STATUS.Necessary
                         Validater.ErrorItem_AUTH_USER_SETTING = Fixed.AUTH_USER_SETTING.PINCode
                         strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
@@ -120,7 +120,7 @@ Namespace Utility
                     ' the ten-digit "9999999999", fails here as Numeric.
                     If Int32.TryParse(objUserInfo.AuthUserSetting.PINCode, tm_min) = False Then
                         ' Errorだったら
-                        objUserInfo.EditFlag = CEnumDefine.EEditFlag.Error
+                        objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Error
                         Validater.ErrorStatus = Fixed.ERR_STATUS.Numeric
                         Validater.ErrorItem_AUTH_USER_SETTING = Fixed.AUTH_USER_SETTING.PINCode
                         strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
@@ -134,7 +134,7 @@ Namespace Utility
                     ' zeros count: with PinCodeDigit "4", "0123" passes and "123" fails. A
                     ' PinCodeDigit written as "04" would match no PIN.
                     If strPinCodeDigit.Equals(objUserInfo.AuthUserSetting.PINCode.Length.ToString()) = False Then
-                        objUserInfo.EditFlag = CEnumDefine.EEditFlag.Error
+                        objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Error
                         Validater.ErrorStatus = Fixed.ERR_STATUS.StrFixLength
                         Validater.ErrorItem_AUTH_USER_SETTING = Fixed.AUTH_USER_SETTING.PINCode
                         strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
@@ -145,7 +145,7 @@ Namespace Utility
                 If "OneOnMultiPINCodeAuth".Equals(objDeviceInfo.BiometricAuthSetting.BioActionSetting) Then
                     If objUserInfo.AuthUserSetting.PINCode.Equals("") OrElse objUserInfo.AuthUserSetting.PINCode.Equals(String.Empty) OrElse objUserInfo.AuthUserSetting.PINCode = Nothing Then
                         '簡易PW未入力
-                        objUserInfo.EditFlag = CEnumDefine.EEditFlag.Error
+                        objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Error
                         Validater.ErrorStatus = Fixed.ERR_STATUS.Necessary
                         Validater.ErrorItem_AUTH_USER_SETTING = Fixed.AUTH_USER_SETTING.PINCode
                         strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
@@ -154,7 +154,7 @@ Namespace Utility
 
                     If Int32.TryParse(objUserInfo.AuthUserSetting.PINCode, tm_min) = False Then
                         ' Errorだったら
-                        objUserInfo.EditFlag = CEnumDefine.EEditFlag.Error
+                        objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Error
                         Validater.ErrorStatus = Fixed.ERR_STATUS.Numeric
                         Validater.ErrorItem_AUTH_USER_SETTING = Fixed.AUTH_USER_SETTING.PINCode
                         strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
@@ -165,7 +165,7 @@ Namespace Utility
                     '
                     Dim strPinCodeDigit As String = objDeviceInfo.BiometricAuthSetting.PinCodeDigit
                     If strPinCodeDigit.Equals(objUserInfo.AuthUserSetting.PINCode.Length.ToString()) = False Then
-                        objUserInfo.EditFlag = CEnumDefine.EEditFlag.Error
+                        objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Error
                         Validater.ErrorStatus = Fixed.ERR_STATUS.StrFixLength
                         Validater.ErrorItem_AUTH_USER_SETTING = Fixed.AUTH_USER_SETTING.PINCode
                         strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
@@ -179,7 +179,7 @@ Namespace Utility
                 'パスワード一致チェック
                 If SecurityValidator(objUserInfo, objSecurity) = False Then
                     Validater.ErrorItem_AUTH_USER_SETTING = Fixed.AUTH_USER_SETTING.Password
-                    objUserInfo.EditFlag = CEnumDefine.EEditFlag.Error
+                    objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Error
                     strErrorResource = "Error_PasswordAgreement_Variable"
                     Return False
                 End If
@@ -203,7 +203,7 @@ Namespace Utility
                         Next
                         'Track情報がない場合
                         If blnFind = False Then
-                            objUserInfo.EditFlag = CEnumDefine.EEditFlag.Error
+                            objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Error
                             strErrorResource = "ValidateError_TrackNameNoEntry"
                             Return False
                         End If
@@ -240,7 +240,7 @@ Namespace Utility
             If objUserInfo.AuthUserSetting.ServerName.Equals("") AndAlso Array.BinarySearch(astrUserList, objUserInfo.AuthUserSetting.UserName) > -1 Then
                 ' A repeated name marks the row Duplicate rather than Error. Server users
                 ' (non-empty ServerName) skip this test.
-                objUserInfo.EditFlag = CEnumDefine.EEditFlag.Duplicate
+                objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Duplicate
                 strErrorResource = "ValidateError_UserNameDuplicated"
                 Return False
             End If
@@ -399,7 +399,7 @@ Namespace Utility
         ''' </remarks>
         Public Shared Sub ImportDataValidator(ByVal objUserCollection As CUserInfoCollection _
                                              , ByVal objSecurity As CSecurity _
-                                             , objAuthSetting As CAuthSetting _
+                                             , objAuthSetting As DataObjectV613.Device.UserAuth.CAuthSetting _
                                              , objTrackCollection As CTrackInfoCollection _
                                              , ByVal blnDoTrackSetting As Boolean _
                                              , ByVal objDeviceInfo As CAuthDeviceSetting _
@@ -412,7 +412,7 @@ Namespace Utility
             Dim strErrorResource As String = ""
             Dim intIndex As Integer = 0
             For Each objUserInfo As CUserInfo In objUserCollection
-                If objUserInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                If objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add Then
                     InitLimitValue(objUserInfo.AuthUserSetting, IsMonochrome)
                     '個別チェック
                     Validator(objUserInfo, objSecurity, objAuthSetting, intIndex, objUserCollection, objTrackCollection, blnDoTrackSetting, strErrorResource, objDeviceInfo)
@@ -435,7 +435,7 @@ Namespace Utility
         ''' </remarks>
         Public Shared Sub AllValidator(ByVal objUserCollection As CUserInfoCollection _
                                              , ByVal objSecurity As CSecurity _
-                                             , objAuthSetting As CAuthSetting _
+                                             , objAuthSetting As DataObjectV613.Device.UserAuth.CAuthSetting _
                                              , objTrackCollection As CTrackInfoCollection _
                                              , ByVal blnDoTrackSetting As Boolean _
                                              , ByVal objDeviceInfo As CAuthDeviceSetting _
@@ -464,7 +464,7 @@ Namespace Utility
         ''' 【呼び出し元】
         ''' 　CMainForm_User.AllValidate()
         ''' </remarks>
-        Public Shared Sub AllValidator(ByVal objAuthSetting As CAuthSetting _
+        Public Shared Sub AllValidator(ByVal objAuthSetting As DataObjectV613.Device.UserAuth.CAuthSetting _
                                      , ByVal objSecurity As CSecurity _
                                      , objTrackCollection As CTrackInfoCollection _
                                      , ByVal blnDoTrackSetting As Boolean _
@@ -481,7 +481,7 @@ Namespace Utility
                     InitLimitValue(.Item(intIndex).AuthUserSetting, IsMonochrome)
                     ' Limits are reset on every row, including rows marked Delete, but deleted
                     ' rows are not validated and keep their flag.
-                    If .Item(intIndex).EditFlag <> CEnumDefine.EEditFlag.Delete Then
+                    If .Item(intIndex).EditFlag <> DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete Then
                         '個別チェック
                         If Validator(.Item(intIndex), objSecurity, objAuthSetting, intIndex _
                                  , objUserCollection, objTrackCollection _
@@ -493,12 +493,12 @@ Namespace Utility
                                 ' example, indices 5 and up become Add. Any other row is compared
                                 ' with the original at the same index, so rows must keep their
                                 ' positions. A failing row keeps the flag Validator left.
-                                .Item(intIndex).EditFlag = CEnumDefine.EEditFlag.Add
+                                .Item(intIndex).EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
                             Else
                                 If .Item(intIndex).Equals(objOriginalUserCollection.Item(intIndex)) = True Then
-                                    .Item(intIndex).EditFlag = CEnumDefine.EEditFlag.None
+                                    .Item(intIndex).EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.None
                                 Else
-                                    .Item(intIndex).EditFlag = CEnumDefine.EEditFlag.Edit
+                                    .Item(intIndex).EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Edit
                                 End If
                             End If
                         End If
@@ -517,7 +517,7 @@ Namespace Utility
         Public Shared Function IsDuplicate(objUserInfo As CUserInfo _
                                            , intListIndex As Integer _
                                            , objUserDataCollection As CUserInfoCollection _
-                                           , objAuthSetting As CAuthSetting _
+                                           , objAuthSetting As DataObjectV613.Device.UserAuth.CAuthSetting _
                                            ) As Boolean
 
             ' Server authentication never reports a name clash. An intListIndex of -1 (used when
@@ -782,7 +782,7 @@ Namespace Utility
             Dim intMaxCount As Integer = 0
             '-------  「認証カウント」を0にする
             For i As Integer = 0 To objFromData.Count - 1
-                objFromData.Item(i).EditFlag = CEnumDefine.EEditFlag.Add
+                objFromData.Item(i).EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
                 'ユーザーグループの処理を行う
                 InitReferGroupList(objFromData.Item(i))
 
@@ -1415,7 +1415,7 @@ Namespace Utility
         Public Shared Function IsDuplicate_IcCard(objUserInfo As CUserInfo _
                                             , intListIndex As Integer _
                                             , objUserDataCollection As CUserInfoCollection _
-                                           , objAuthSetting As CAuthSetting _
+                                           , objAuthSetting As DataObjectV613.Device.UserAuth.CAuthSetting _
                                            ) As Boolean
             ' Two rows clash only when the existing row uses card authentication with a non-empty
             ' ID and both the ID and the card type are equal. IDs are compared as stored, without

@@ -33,7 +33,7 @@ Namespace Utility
 		'''  </summary>
 		'''  <param name="objServerSetting">チェック内容</param>
 		'''  <remarks></remarks>
-		Public Shared Function IsEdited(objServerSetting As CAuthSetting) As Boolean
+		Public Shared Function IsEdited(objServerSetting As DataObjectV613.Device.UserAuth.CAuthSetting) As Boolean
 			Return objServerSetting.IsServerEdited()
 		End Function
 
@@ -42,7 +42,7 @@ Namespace Utility
 		'''  </summary>
 		'''  <param name="objServerSetting">チェック内容</param>
 		'''  <remarks></remarks>
-		Public Shared Function IsError(objServerSetting As CAuthSetting) As Boolean
+		Public Shared Function IsError(objServerSetting As DataObjectV613.Device.UserAuth.CAuthSetting) As Boolean
 			Return objServerSetting.IsServerError()
 		End Function
 
