@@ -251,7 +251,7 @@ Public Class MfpPageNameSetting
     ''' </summary>
     ''' <param name="intObjectIndex"></param>
     ''' <remarks></remarks>
-    Private Property GetObject(ByVal intObjectIndex As Integer) As CProgramPageName
+    Default Friend Property GetObject(ByVal intObjectIndex As Integer) As CProgramPageName
         Get
             Return m_DeviceInfo.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(intObjectIndex)
         End Get

@@ -91,7 +91,7 @@ Public Class MfpPrefixSuffixSetting
     ''' <summary>編集状況</summary>
     ''' <value>Enums.EEditFlag</value>
     ''' <remarks>duplicateメソッドして登録されていない時にNewflagを返す</remarks>
-    Private Property EditFlagData(ByVal intIndex As Integer) As EEditFlag
+    Default Friend Property EditFlagData(ByVal intIndex As Integer) As EEditFlag
         Get
             ' Combines the flags of the prefix and suffix halves of one slot. If one half is
             ' Newflag and the other NowUseflag, the slot counts as in use. In every other case the

@@ -408,7 +408,7 @@ Public Class MfpProgramKeySettingVLAN
     End Sub
 
     ''' <summary>選択している行のデータを取得</summary>
-    Private Property GetObject(ByVal intObjectIndex As Integer) As CProgramKey
+    Default Friend Property GetObject(ByVal intObjectIndex As Integer) As CProgramKey
         Get
             ' The index is a collection position, taken from a row tag, not a list row number.
             Return Me.m_DeviceInfo.DeviceDataVLAN.Address.ProgramKeyCollection(intObjectIndex)

@@ -153,7 +153,7 @@ Public Class MfpICCServerGroupInfo
             Next
         End With
     End Sub
-    Private Property GetObject(ByVal intObjectIndex As Integer) As DataObjectV613.Device.UserAuth.Parameter.CIccServerGroupInfo
+    Default Friend Property GetObject(ByVal intObjectIndex As Integer) As DataObjectV613.Device.UserAuth.Parameter.CIccServerGroupInfo
         Get
             Return m_DeviceInfo.DeviceData.Authentication.AuthSetting.ServerGroupSetting.IccServerGroupInfoList(intObjectIndex)
         End Get

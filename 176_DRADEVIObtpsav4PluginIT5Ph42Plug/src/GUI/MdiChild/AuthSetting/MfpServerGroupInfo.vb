@@ -568,7 +568,7 @@ Partial Public Class MfpServerGroupInfo
 
     End Sub
 
-    Private Property GetObject(ByVal intObjectIndex As Integer) As CServerGroupInfo
+    Default Friend Property GetObject(ByVal intObjectIndex As Integer) As CServerGroupInfo
         Get
             Return (m_DeviceInfo.DeviceData.Authentication.AuthSetting.ServerGroupSetting.ServerGroupInfoList(intObjectIndex))
         End Get

@@ -694,7 +694,7 @@ Namespace GUI.MdiChild.AuthSetting
         ''' Indexes TrackCollection by collection position, not by list row; row positions go
         ''' through GetObjectIndex.
         ''' </summary>
-        Private Property GetObject(ByVal intObjectIndex As Integer) As v4.DataObjectV613.Device.UserAuth.CTrackInfo
+        Default Friend Property GetObject(ByVal intObjectIndex As Integer) As v4.DataObjectV613.Device.UserAuth.CTrackInfo
             Get
                 Return m_DeviceInfo.DeviceData.Authentication.TrackCollection(intObjectIndex)
             End Get

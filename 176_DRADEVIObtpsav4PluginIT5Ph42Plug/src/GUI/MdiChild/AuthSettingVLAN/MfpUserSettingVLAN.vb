@@ -1041,7 +1041,7 @@ Public Class MfpUserSettingVLAN
     ''' The setter replaces the entry in UserCollection, so assigning through it changes the device
     ''' data.
     ''' </summary>
-    Private Property GetObject(ByVal intObjectIndex As Integer) As CUserInfo
+    Default Friend Property GetObject(ByVal intObjectIndex As Integer) As CUserInfo
         Get
             Return m_DeviceInfo.DeviceDataVLAN.Authentication.UserCollection.Item(intObjectIndex)
         End Get
