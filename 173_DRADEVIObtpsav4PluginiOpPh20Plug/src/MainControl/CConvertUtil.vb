@@ -1,6 +1,14 @@
+' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined: its backup and SdkLib are V6.1.3's (MfpBackup).
+#If IT5PH42PLUGIN Then
+Imports MfpBackup = DRADEVIO.bt.psa.v4.BackupV613
+Imports DRADEVIO.bt.psa.v4.BackupV613.MfpData.DeviceManagement
+Imports DRADEVIO.bt.psa.v4.SdkLibV613.ComSequence.CSdkSequence
+#Else
+Imports MfpBackup = DRADEVIO.bt.psa.v4.BackupV34
 Imports DRADEVIO.bt.psa.v4.BackupV34.MfpData.DeviceManagement
-Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 Imports DRADEVIO.bt.psa.v4.SdkLibV34.ComSequence.CSdkSequence
+#End If
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 
 Namespace MainControl
     ''' <summary>
@@ -11,8 +19,8 @@ Namespace MainControl
         ''' source, source.AdminInfo and source.OpenApiInfo must not be Nothing; each is
         ''' dereferenced without a check.
         ''' </summary>
-        Shared Function ConvertDeviceManagementInfo(ByVal source As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo) As DRADEVIO.bt.psa.v4.BackupV34.MfpData.DeviceManagement.CBackupDeviceManagementInfo
-            Dim dest As New DRADEVIO.bt.psa.v4.BackupV34.MfpData.DeviceManagement.CBackupDeviceManagementInfo
+        Shared Function ConvertDeviceManagementInfo(ByVal source As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo) As MfpBackup.MfpData.DeviceManagement.CBackupDeviceManagementInfo
+            Dim dest As New MfpBackup.MfpData.DeviceManagement.CBackupDeviceManagementInfo
 
             dest.AccessLimitOn = source.AccessLimitOn
             dest.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy
@@ -51,22 +59,22 @@ Namespace MainControl
 
         Private Shared Function convertAccessPermessionList(
             ByVal sourceList As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CAccessPermissionCollection
-            ) As DRADEVIO.bt.psa.v4.BackupV34.MfpData.DeviceManagement.CAccessPermissionCollection
+            ) As MfpBackup.MfpData.DeviceManagement.CAccessPermissionCollection
             If sourceList Is Nothing Then
                 Return Nothing
             End If
 
-            Dim destList As New DRADEVIO.bt.psa.v4.BackupV34.MfpData.DeviceManagement.CAccessPermissionCollection
+            Dim destList As New MfpBackup.MfpData.DeviceManagement.CAccessPermissionCollection
 
             ' Items are converted one to one in the same order; duplicates are kept.
             For i As Integer = 0 To sourceList.Count - 1
-                Dim accessPermession As New DRADEVIO.bt.psa.v4.BackupV34.MfpData.DeviceManagement.CAccessPermission
+                Dim accessPermession As New MfpBackup.MfpData.DeviceManagement.CAccessPermission
 
                 ' Enums are mapped by name: the v2 value's text is parsed as a v4 EFunction name,
                 ' case-sensitively. The file keeps only the functions its EFunction defines; the
                 ' program's other functions are left out.
-                If Not [Enum].IsDefined(GetType(DRADEVIO.bt.psa.v4.BackupV34.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList(i).FunctionKind.ToString) Then Continue For
-                accessPermession.FunctionKind = [Enum].Parse(GetType(DRADEVIO.bt.psa.v4.BackupV34.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList(i).FunctionKind.ToString)
+                If Not [Enum].IsDefined(GetType(MfpBackup.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList(i).FunctionKind.ToString) Then Continue For
+                accessPermession.FunctionKind = [Enum].Parse(GetType(MfpBackup.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList(i).FunctionKind.ToString)
                 accessPermession.HavePermission = sourceList(i).HavePermission
                 destList.Add(accessPermession)
             Next
@@ -76,27 +84,27 @@ Namespace MainControl
 
         Private Shared Function convertLoadConfigList(
             ByVal sourceList As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CLoadConfigCollection
-            ) As DRADEVIO.bt.psa.v4.BackupV34.MfpData.DeviceManagement.CLoadConfigCollection
+            ) As MfpBackup.MfpData.DeviceManagement.CLoadConfigCollection
             If sourceList Is Nothing Then
                 Return Nothing
             End If
 
-            Dim dest As New DRADEVIO.bt.psa.v4.BackupV34.MfpData.DeviceManagement.CLoadConfigCollection
+            Dim dest As New MfpBackup.MfpData.DeviceManagement.CLoadConfigCollection
 
             For i As Integer = 0 To sourceList.Count - 1
-                Dim loadConfig As New DRADEVIO.bt.psa.v4.BackupV34.MfpData.DeviceManagement.CLoadConfig
+                Dim loadConfig As New MfpBackup.MfpData.DeviceManagement.CLoadConfig
 
                 ' This is the same name-based mapping as for access permissions, so only the
                 ' functions that both enums name are kept.
-                If Not [Enum].IsDefined(GetType(DRADEVIO.bt.psa.v4.BackupV34.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList.Item(i).FunctionKind.ToString) Then Continue For
-                loadConfig.FunctionKind = [Enum].Parse(GetType(DRADEVIO.bt.psa.v4.BackupV34.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList.Item(i).FunctionKind.ToString)
+                If Not [Enum].IsDefined(GetType(MfpBackup.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList.Item(i).FunctionKind.ToString) Then Continue For
+                loadConfig.FunctionKind = [Enum].Parse(GetType(MfpBackup.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList.Item(i).FunctionKind.ToString)
                 loadConfig.CanOperate = sourceList.Item(i).CanOperate
                 loadConfig.DoLoad = sourceList.Item(i).DoLoad
                 loadConfig.DoWrite = sourceList.Item(i).DoWrite
                 loadConfig.LastAccessDate = sourceList.Item(i).LastAccessDate
                 ' LoadOption is mapped by name into ELoadOption, with the same rules as
                 ' FunctionKind.
-                loadConfig.LoadOption = [Enum].Parse(GetType(DRADEVIO.bt.psa.v4.BackupV34.MfpData.DeviceManagement.CEnumDefine.ELoadOption), sourceList.Item(i).LoadOption.ToString)
+                loadConfig.LoadOption = [Enum].Parse(GetType(MfpBackup.MfpData.DeviceManagement.CEnumDefine.ELoadOption), sourceList.Item(i).LoadOption.ToString)
                 dest.Add(loadConfig)
             Next
 

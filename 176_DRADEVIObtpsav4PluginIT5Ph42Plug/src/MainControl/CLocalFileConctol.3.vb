@@ -45,7 +45,6 @@ Partial Public Class CLocalFileConctol
             Dim ubox As New DataObjectV613.Device.Box.CBoxInfo
             ubox.ComInf.BoxName = _Device.DeviceData.DeviceAdminSetting.NetworkSetting.MailReceive.MailReceivePrint.CompulsionBox.BoxDesignationName
             ubox.IsGenFormatAutoCnv = _Device.DeviceData.DeviceAdminSetting.NetworkSetting.MailReceive.MailReceivePrint.CompulsionBox.IsGenFormatAutoCnv
-            ubox.IsSmbEncryption = _Device.DeviceData.DeviceAdminSetting.NetworkSetting.MailReceive.MailReceivePrint.CompulsionBox.IsSmbEncryption
             ubox.CreateInf.UserName = "Public"
             ' Each new box is added to the list before the next getEmptyBoxId call, so every call
             ' is given a list holding all boxes created earlier in this method.
@@ -62,10 +61,10 @@ Partial Public Class CLocalFileConctol
         ' Boxes are only created for None or Added entries, and those loops turn both flags into
         ' Modified, so if they ran first no box would be made.
         For i As Integer = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1
-            Dim ab As CAbbr = _Device.DeviceData.Address.AbbrCollection.Item(i)
+            Dim ab As DataObjectV613.Device.Address.CAbbr = _Device.DeviceData.Address.AbbrCollection.Item(i)
 
             Select Case ab.EditFlag
-                Case EEditFlag.None, EEditFlag.Added
+                Case EEditFlag.Registered, EEditFlag.Added
                     ' Only box-mode entries without a BoxID get a new public box, built from their
                     ' box-mode settings. Modified and Deleted entries never get one here.
                     If ab.SendConfiguration.AddressInfo.SendMode = "Box" Then
@@ -74,7 +73,6 @@ Partial Public Class CLocalFileConctol
                             Dim ubox As New DataObjectV613.Device.Box.CBoxInfo
                             ubox.ComInf.BoxName = ab.SendConfiguration.AddressInfo.BoxMode.Name
                             ubox.IsGenFormatAutoCnv = ab.SendConfiguration.AddressInfo.BoxMode.IsGenFormatAutoCnv
-                            ubox.IsSmbEncryption = ab.SendConfiguration.AddressInfo.BoxMode.IsSmbEncryption
                             ubox.CreateInf.UserName = "Public"
                             ubox.BoxID = getEmptyBoxId(_Device.DeviceData.DeviceBox.UserBoxList)
                             ubox.ComInf.BoxAttribute.Attribute = "Public"
@@ -98,14 +96,13 @@ Partial Public Class CLocalFileConctol
             Dim pk As DataObjectV613.Device.Address.CProgramKey = _Device.DeviceData.Address.ProgramKeyCollection.Item(i)
 
             Select Case pk.EditFlag
-                Case EEditFlag.None, EEditFlag.Added
+                Case EEditFlag.Registered, EEditFlag.Added
                     If pk.SendConfiguration.AddressInfo.SendMode = "Box" Then
                         If pk.SendConfiguration.AddressInfo.BoxMode.BoxID Is Nothing OrElse _
                         pk.SendConfiguration.AddressInfo.BoxMode.BoxID.Equals("") Then
                             Dim ubox As New DataObjectV613.Device.Box.CBoxInfo
                             ubox.ComInf.BoxName = pk.SendConfiguration.AddressInfo.BoxMode.Name
                             ubox.IsGenFormatAutoCnv = pk.SendConfiguration.AddressInfo.BoxMode.IsGenFormatAutoCnv
-                            ubox.IsSmbEncryption = pk.SendConfiguration.AddressInfo.BoxMode.IsSmbEncryption
                             ubox.CreateInf.UserName = "Public"
                             ubox.BoxID = getEmptyBoxId(_Device.DeviceData.DeviceBox.UserBoxList)
                             ubox.ComInf.BoxAttribute.Attribute = "Public"
@@ -122,14 +119,14 @@ Partial Public Class CLocalFileConctol
 
         Next
 
-        ' From here on, None and Added entries become Modified so they are written. Each Deleted
-        ' entry is replaced by a blank object that keeps only its number and the Cleared flag, so
+        ' From here on, Registered and Added entries become Modified so they are written. Each Deleted
+        ' entry is replaced by a blank object that keeps only its number and the NotRegistered flag, so
         ' the count and positions of the collection do not change.
         For i As Integer = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1
-            Dim ab As CAbbr = _Device.DeviceData.Address.AbbrCollection.Item(i)
+            Dim ab As DataObjectV613.Device.Address.CAbbr = _Device.DeviceData.Address.AbbrCollection.Item(i)
 
             Select Case ab.EditFlag
-                Case EEditFlag.None, EEditFlag.Added
+                Case EEditFlag.Registered, EEditFlag.Added
                     ' Only entries that are written get their SMB data updated; Modified and
                     ' Deleted entries skip this.
                     ab.EditFlag = EEditFlag.Modified
@@ -140,7 +137,7 @@ Partial Public Class CLocalFileConctol
                 Case EEditFlag.Deleted
                     Dim ab_new As New DataObjectV613.Device.Address.CAbbr
                     ab_new.AbbrNo = ab.AbbrNo
-                    ab_new.EditFlag = EEditFlag.Cleared
+                    ab_new.EditFlag = EEditFlag.NotRegistered
                     ab = ab_new
             End Select
 
@@ -152,14 +149,14 @@ Partial Public Class CLocalFileConctol
             Dim gab As DataObjectV613.Device.Address.CGroupAbbr = _Device.DeviceData.Address.GroupAbbrCollection.Item(i)
 
             Select Case gab.EditFlag
-                Case EEditFlag.None, EEditFlag.Added
+                Case EEditFlag.Registered, EEditFlag.Added
                     gab.EditFlag = EEditFlag.Modified
                 Case EEditFlag.Modified
                     'Nothing
                 Case EEditFlag.Deleted
                     Dim gab_new As New DataObjectV613.Device.Address.CGroupAbbr
                     gab_new.GroupAbbrNo = gab.GroupAbbrNo
-                    gab_new.EditFlag = EEditFlag.Cleared
+                    gab_new.EditFlag = EEditFlag.NotRegistered
                     gab = gab_new
             End Select
 
@@ -172,7 +169,7 @@ Partial Public Class CLocalFileConctol
             Dim pk As DataObjectV613.Device.Address.CProgramKey = _Device.DeviceData.Address.ProgramKeyCollection.Item(i)
 
             Select Case pk.EditFlag
-                Case EEditFlag.None, EEditFlag.Added
+                Case EEditFlag.Registered, EEditFlag.Added
                     pk.EditFlag = EEditFlag.Modified
                     'アドレス設定がある場合、SMBデータとしてバックアップする
                     CAddressSetting.UpdateSmbData(pk.SendConfiguration.AddressInfo)
@@ -181,7 +178,7 @@ Partial Public Class CLocalFileConctol
                 Case EEditFlag.Deleted
                     Dim pk_new As New DataObjectV613.Device.Address.CProgramKey
                     pk_new.KeyNo = pk.KeyNo
-                    pk_new.EditFlag = EEditFlag.Cleared
+                    pk_new.EditFlag = EEditFlag.NotRegistered
                     pk = pk_new
             End Select
             _Device.DeviceData.Address.ProgramKeyCollection.Item(i) = pk
@@ -194,14 +191,14 @@ Partial Public Class CLocalFileConctol
             Dim pp As DataObjectV613.Device.Address.Parameter.CProgramPageName = _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Item(i)
 
             Select Case pp.EditFlag
-                Case EEditFlag.None, EEditFlag.Added
+                Case EEditFlag.Registered, EEditFlag.Added
                     pp.EditFlag = EEditFlag.Modified
                 Case EEditFlag.Modified
                     'Nothing
                 Case EEditFlag.Deleted
                     Dim pp_new As New DataObjectV613.Device.Address.Parameter.CProgramPageName
                     pp_new.Index = pp.Index
-                    pp_new.EditFlag = EEditFlag.Cleared
+                    pp_new.EditFlag = EEditFlag.NotRegistered
                     pp = pp_new
             End Select
 
@@ -215,59 +212,59 @@ Partial Public Class CLocalFileConctol
             ' are left as they are. Subject entries also have Entry set to the string "False"
             ' before clearing, which the other three lists do not.
             For i As Integer = 0 To .SubjectSettingList.Count - 1
-                Dim wSetting As DataObjectV613.Device.AdminSetting.Permanent.CScan.CDefaultSetting = .SubjectSettingList(i)
+                Dim wSetting = .SubjectSettingList(i)
 
                 Select Case wSetting.EditFlag
-                    Case EEditFlag.None, EEditFlag.Added
+                    Case EEditFlag.Registered, EEditFlag.Added
                         wSetting.EditFlag = EEditFlag.Modified
                     Case EEditFlag.Modified
                         Continue For
                     Case EEditFlag.Deleted
                         wSetting.Entry = Boolean.FalseString
                         wSetting.ClearData()
-                        wSetting.EditFlag = EEditFlag.Cleared
+                        wSetting.EditFlag = EEditFlag.NotRegistered
                 End Select
             Next
 
             For i As Integer = 0 To .ContentSettingList.Count - 1
-                Dim wSetting As DataObjectV613.Device.AdminSetting.Permanent.CScan.CDefaultSetting = .ContentSettingList(i)
+                Dim wSetting = .ContentSettingList(i)
 
                 Select Case wSetting.EditFlag
-                    Case EEditFlag.None, EEditFlag.Added
+                    Case EEditFlag.Registered, EEditFlag.Added
                         wSetting.EditFlag = EEditFlag.Modified
                     Case EEditFlag.Modified
                         Continue For
                     Case EEditFlag.Deleted
                         wSetting.ClearData()
-                        wSetting.EditFlag = EEditFlag.Cleared
+                        wSetting.EditFlag = EEditFlag.NotRegistered
                 End Select
             Next
 
             For i As Integer = 0 To .PrefixSettingList.Count - 1
-                Dim wSetting As DataObjectV613.Device.AdminSetting.Permanent.CScan.CDefaultSetting = .PrefixSettingList(i)
+                Dim wSetting = .PrefixSettingList(i)
 
                 Select Case wSetting.EditFlag
-                    Case EEditFlag.None, EEditFlag.Added
+                    Case EEditFlag.Registered, EEditFlag.Added
                         wSetting.EditFlag = EEditFlag.Modified
                     Case EEditFlag.Modified
                         Continue For
                     Case EEditFlag.Deleted
                         wSetting.ClearData()
-                        wSetting.EditFlag = EEditFlag.Cleared
+                        wSetting.EditFlag = EEditFlag.NotRegistered
                 End Select
             Next
 
             For i As Integer = 0 To .SuffixSettingList.Count - 1
-                Dim wSetting As DataObjectV613.Device.AdminSetting.Permanent.CScan.CDefaultSetting = .SuffixSettingList(i)
+                Dim wSetting = .SuffixSettingList(i)
 
                 Select Case wSetting.EditFlag
-                    Case EEditFlag.None, EEditFlag.Added
+                    Case EEditFlag.Registered, EEditFlag.Added
                         wSetting.EditFlag = EEditFlag.Modified
                     Case EEditFlag.Modified
                         Continue For
                     Case EEditFlag.Deleted
                         wSetting.ClearData()
-                        wSetting.EditFlag = EEditFlag.Cleared
+                        wSetting.EditFlag = EEditFlag.NotRegistered
                 End Select
             Next
         End With
@@ -301,7 +298,7 @@ Partial Public Class CLocalFileConctol
             Dim u As DataObjectV613.Device.UserAuth.CUserInfo = _Device.DeviceData.Authentication.UserCollection(i)
 
             Select Case u.EditFlag
-                Case EEditFlag.None
+                Case EEditFlag.Registered
                 Case EEditFlag.Added
                 Case EEditFlag.Modified
                 Case EEditFlag.Deleted
@@ -390,7 +387,7 @@ Partial Public Class CLocalFileConctol
                 Dim u As DataObjectV613.Device.UserAuth.CUserInfo = _Device.DeviceData.Authentication.UserCollection(i)
 
                 Select Case u.EditFlag
-                    Case EEditFlag.None
+                    Case EEditFlag.Registered
                         'Nothing
                     Case EEditFlag.Added
                         Dim info As New DataObjectV613.Device.Box.CBoxInfo
@@ -416,7 +413,7 @@ Partial Public Class CLocalFileConctol
         For i As Integer = _Device.DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
             Dim u As DataObjectV613.Device.UserAuth.CUserInfo = _Device.DeviceData.Authentication.UserCollection(i)
             Select Case u.EditFlag
-                Case EEditFlag.Added, EEditFlag.None, EEditFlag.Modified
+                Case EEditFlag.Added, EEditFlag.Registered, EEditFlag.Modified
                     u.EditFlag = EEditFlag.Modified
                     If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.IsBiometric Then
                         If Not u.UserAuthData.AuthData Is Nothing AndAlso u.UserAuthData.AuthData.Length > 0 Then
@@ -458,7 +455,7 @@ Partial Public Class CLocalFileConctol
             Dim t As DataObjectV613.Device.UserAuth.CTrackInfo = _Device.DeviceData.Authentication.TrackCollection(i)
 
             Select Case t.EditFlag
-                Case EEditFlag.None
+                Case EEditFlag.Registered
                 Case EEditFlag.Added
                 Case EEditFlag.Modified
                 ' Only a deleted track with a name is recorded. A deleted track with an empty name
@@ -492,7 +489,7 @@ Partial Public Class CLocalFileConctol
             Dim t As DataObjectV613.Device.UserAuth.CTrackInfo = _Device.DeviceData.Authentication.TrackCollection(i)
 
             Select Case t.EditFlag
-                Case EEditFlag.None, EEditFlag.Added
+                Case EEditFlag.Registered, EEditFlag.Added
                     t.EditFlag = EEditFlag.Modified
                 Case EEditFlag.Modified
                 Case EEditFlag.Deleted
@@ -516,17 +513,16 @@ Partial Public Class CLocalFileConctol
             ' The VLAN data repeats the main steps on DeviceDataVLAN, with two differences: boxes
             ' are still created in and removed from the main DeviceData box list, and the server
             ' group lists are not processed for it.
-            Dim ab As CAbbr = _Device.DeviceDataVLAN.Address.AbbrCollection.Item(i)
+            Dim ab As DataObjectV613.Device.Address.CAbbr = _Device.DeviceDataVLAN.Address.AbbrCollection.Item(i)
 
             Select Case ab.EditFlag
-                Case EEditFlag.None, EEditFlag.Added
+                Case EEditFlag.Registered, EEditFlag.Added
                     If ab.SendConfiguration.AddressInfo.SendMode = "Box" Then
                         If ab.SendConfiguration.AddressInfo.BoxMode.BoxID Is Nothing OrElse _
                         ab.SendConfiguration.AddressInfo.BoxMode.BoxID.Equals("") Then
                             Dim ubox As New DataObjectV613.Device.Box.CBoxInfo
                             ubox.ComInf.BoxName = ab.SendConfiguration.AddressInfo.BoxMode.Name
                             ubox.IsGenFormatAutoCnv = ab.SendConfiguration.AddressInfo.BoxMode.IsGenFormatAutoCnv
-                            ubox.IsSmbEncryption = ab.SendConfiguration.AddressInfo.BoxMode.IsSmbEncryption
                             ubox.CreateInf.UserName = "Public"
                             ' VLAN entries draw IDs from the main DeviceData box list and add
                             ' their boxes to it. Each ID therefore only has to be free among all
@@ -552,14 +548,13 @@ Partial Public Class CLocalFileConctol
             Dim pk As DataObjectV613.Device.Address.CProgramKey = _Device.DeviceDataVLAN.Address.ProgramKeyCollection.Item(i)
 
             Select Case pk.EditFlag
-                Case EEditFlag.None, EEditFlag.Added
+                Case EEditFlag.Registered, EEditFlag.Added
                     If pk.SendConfiguration.AddressInfo.SendMode = "Box" Then
                         If pk.SendConfiguration.AddressInfo.BoxMode.BoxID Is Nothing OrElse _
                         pk.SendConfiguration.AddressInfo.BoxMode.BoxID.Equals("") Then
                             Dim ubox As New DataObjectV613.Device.Box.CBoxInfo
                             ubox.ComInf.BoxName = pk.SendConfiguration.AddressInfo.BoxMode.Name
                             ubox.IsGenFormatAutoCnv = pk.SendConfiguration.AddressInfo.BoxMode.IsGenFormatAutoCnv
-                            ubox.IsSmbEncryption = pk.SendConfiguration.AddressInfo.BoxMode.IsSmbEncryption
                             ubox.CreateInf.UserName = "Public"
                             ubox.BoxID = getEmptyBoxId(_Device.DeviceData.DeviceBox.UserBoxList)
                             ubox.ComInf.BoxAttribute.Attribute = "Public"
@@ -578,10 +573,10 @@ Partial Public Class CLocalFileConctol
 
         'アドレス　短縮
         For i As Integer = 0 To _Device.DeviceDataVLAN.Address.AbbrCollection.Count - 1
-            Dim ab As CAbbr = _Device.DeviceDataVLAN.Address.AbbrCollection.Item(i)
+            Dim ab As DataObjectV613.Device.Address.CAbbr = _Device.DeviceDataVLAN.Address.AbbrCollection.Item(i)
 
             Select Case ab.EditFlag
-                Case EEditFlag.None, EEditFlag.Added
+                Case EEditFlag.Registered, EEditFlag.Added
                     ab.EditFlag = EEditFlag.Modified
                     'アドレス設定がある場合、SMBデータとしてバックアップする
                     CAddressSetting.UpdateSmbData(ab.SendConfiguration.AddressInfo)
@@ -590,7 +585,7 @@ Partial Public Class CLocalFileConctol
                 Case EEditFlag.Deleted
                     Dim ab_new As New DataObjectV613.Device.Address.CAbbr
                     ab_new.AbbrNo = ab.AbbrNo
-                    ab_new.EditFlag = EEditFlag.Cleared
+                    ab_new.EditFlag = EEditFlag.NotRegistered
                     ab = ab_new
             End Select
 
@@ -603,14 +598,14 @@ Partial Public Class CLocalFileConctol
             Dim gab As DataObjectV613.Device.Address.CGroupAbbr = _Device.DeviceDataVLAN.Address.GroupAbbrCollection.Item(i)
 
             Select Case gab.EditFlag
-                Case EEditFlag.None, EEditFlag.Added
+                Case EEditFlag.Registered, EEditFlag.Added
                     gab.EditFlag = EEditFlag.Modified
                 Case EEditFlag.Modified
                     'Nothing
                 Case EEditFlag.Deleted
                     Dim gab_new As New DataObjectV613.Device.Address.CGroupAbbr
                     gab_new.GroupAbbrNo = gab.GroupAbbrNo
-                    gab_new.EditFlag = EEditFlag.Cleared
+                    gab_new.EditFlag = EEditFlag.NotRegistered
                     gab = gab_new
             End Select
 
@@ -624,7 +619,7 @@ Partial Public Class CLocalFileConctol
             Dim pk As DataObjectV613.Device.Address.CProgramKey = _Device.DeviceDataVLAN.Address.ProgramKeyCollection.Item(i)
 
             Select Case pk.EditFlag
-                Case EEditFlag.None, EEditFlag.Added
+                Case EEditFlag.Registered, EEditFlag.Added
                     pk.EditFlag = EEditFlag.Modified
                     'アドレス設定がある場合、SMBデータとしてバックアップする
                     CAddressSetting.UpdateSmbData(pk.SendConfiguration.AddressInfo)
@@ -633,7 +628,7 @@ Partial Public Class CLocalFileConctol
                 Case EEditFlag.Deleted
                     Dim pk_new As New DataObjectV613.Device.Address.CProgramKey
                     pk_new.KeyNo = pk.KeyNo
-                    pk_new.EditFlag = EEditFlag.Cleared
+                    pk_new.EditFlag = EEditFlag.NotRegistered
                     pk = pk_new
             End Select
             _Device.DeviceDataVLAN.Address.ProgramKeyCollection.Item(i) = pk
@@ -646,14 +641,14 @@ Partial Public Class CLocalFileConctol
             Dim pp As DataObjectV613.Device.Address.Parameter.CProgramPageName = _Device.DeviceDataVLAN.Address.ProgramPageNameInf.ProgramPageNameList.Item(i)
 
             Select Case pp.EditFlag
-                Case EEditFlag.None, EEditFlag.Added
+                Case EEditFlag.Registered, EEditFlag.Added
                     pp.EditFlag = EEditFlag.Modified
                 Case EEditFlag.Modified
                     'Nothing
                 Case EEditFlag.Deleted
                     Dim pp_new As New DataObjectV613.Device.Address.Parameter.CProgramPageName
                     pp_new.Index = pp.Index
-                    pp_new.EditFlag = EEditFlag.Cleared
+                    pp_new.EditFlag = EEditFlag.NotRegistered
                     pp = pp_new
             End Select
 
@@ -684,7 +679,7 @@ Partial Public Class CLocalFileConctol
             Dim u As DataObjectV613.Device.UserAuth.CUserInfo = _Device.DeviceDataVLAN.Authentication.UserCollection(i)
 
             Select Case u.EditFlag
-                Case EEditFlag.None
+                Case EEditFlag.Registered
                 Case EEditFlag.Added
                 Case EEditFlag.Modified
                 Case EEditFlag.Deleted
@@ -758,7 +753,7 @@ Partial Public Class CLocalFileConctol
                 Dim u As DataObjectV613.Device.UserAuth.CUserInfo = _Device.DeviceDataVLAN.Authentication.UserCollection(i)
 
                 Select Case u.EditFlag
-                    Case EEditFlag.None
+                    Case EEditFlag.Registered
                         'Nothing
                     Case EEditFlag.Added
                         Dim info As New DataObjectV613.Device.Box.CBoxInfo
@@ -784,7 +779,7 @@ Partial Public Class CLocalFileConctol
         For i As Integer = _Device.DeviceDataVLAN.Authentication.UserCollection.Count - 1 To 0 Step -1
             Dim u As DataObjectV613.Device.UserAuth.CUserInfo = _Device.DeviceDataVLAN.Authentication.UserCollection(i)
             Select Case u.EditFlag
-                Case EEditFlag.Added, EEditFlag.None, EEditFlag.Modified
+                Case EEditFlag.Added, EEditFlag.Registered, EEditFlag.Modified
                     u.EditFlag = EEditFlag.Modified
                     If _Device.DeviceDataVLAN.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.IsBiometric Then
                         If Not u.UserAuthData.AuthData Is Nothing AndAlso u.UserAuthData.AuthData.Length > 0 Then
@@ -818,7 +813,7 @@ Partial Public Class CLocalFileConctol
             Dim t As DataObjectV613.Device.UserAuth.CTrackInfo = _Device.DeviceDataVLAN.Authentication.TrackCollection(i)
 
             Select Case t.EditFlag
-                Case EEditFlag.None
+                Case EEditFlag.Registered
                 Case EEditFlag.Added
                 Case EEditFlag.Modified
                 Case EEditFlag.Deleted
@@ -847,7 +842,7 @@ Partial Public Class CLocalFileConctol
             Dim t As DataObjectV613.Device.UserAuth.CTrackInfo = _Device.DeviceDataVLAN.Authentication.TrackCollection(i)
 
             Select Case t.EditFlag
-                Case EEditFlag.None, EEditFlag.Added
+                Case EEditFlag.Registered, EEditFlag.Added
                     t.EditFlag = EEditFlag.Modified
                 Case EEditFlag.Modified
                 Case EEditFlag.Deleted
@@ -869,7 +864,7 @@ Partial Public Class CLocalFileConctol
             ' IsEntryInfo False and Cleared, so list positions stay.
             Dim authServerInfo = _Device.DeviceData.Authentication.AuthSetting.ServerGroupSetting.AuthenticationServerInfoList(iCount)
             Select Case authServerInfo.EditFlag
-                Case EEditFlag.None, EEditFlag.Modified, EEditFlag.Added
+                Case EEditFlag.Registered, EEditFlag.Modified, EEditFlag.Added
                     authServerInfo.EditFlag = EEditFlag.Modified
                     authServerInfo.IsEntryInfo = True
                 Case EEditFlag.Deleted
@@ -877,7 +872,7 @@ Partial Public Class CLocalFileConctol
                     authServerInfo = New DataObjectV613.Device.UserAuth.Parameter.CAuthenticationServerInfo With {
                     .Index = authServerInfo.Index,
                     .IsEntryInfo = False,
-                    .EditFlag = EEditFlag.Cleared
+                    .EditFlag = EEditFlag.NotRegistered
                      }
             End Select
             _Device.DeviceData.Authentication.AuthSetting.ServerGroupSetting.AuthenticationServerInfoList(iCount) = authServerInfo
@@ -886,7 +881,7 @@ Partial Public Class CLocalFileConctol
         For iCount As Integer = 0 To _Device.DeviceData.Authentication.AuthSetting.ServerGroupSetting.ServerGroupInfoList.Count - 1
             Dim srvGroupInfo = _Device.DeviceData.Authentication.AuthSetting.ServerGroupSetting.ServerGroupInfoList(iCount)
             Select Case srvGroupInfo.EditFlag
-                Case EEditFlag.None, EEditFlag.Modified, EEditFlag.Added
+                Case EEditFlag.Registered, EEditFlag.Modified, EEditFlag.Added
                     srvGroupInfo.EditFlag = EEditFlag.Modified
                     srvGroupInfo.IsEntryInfo = True
                 Case EEditFlag.Deleted
@@ -894,7 +889,7 @@ Partial Public Class CLocalFileConctol
                     srvGroupInfo = New DataObjectV613.Device.UserAuth.Parameter.CServerGroupInfo With {
                     .Index = srvGroupInfo.Index,
                     .IsEntryInfo = False,
-                    .EditFlag = EEditFlag.Cleared
+                    .EditFlag = EEditFlag.NotRegistered
                    }
             End Select
             _Device.DeviceData.Authentication.AuthSetting.ServerGroupSetting.ServerGroupInfoList(iCount) = srvGroupInfo
@@ -903,7 +898,7 @@ Partial Public Class CLocalFileConctol
         For iCount As Integer = 0 To _Device.DeviceData.Authentication.AuthSetting.ServerGroupSetting.IccServerGroupInfoList.Count - 1
             Dim iccSrvGroupInfo = _Device.DeviceData.Authentication.AuthSetting.ServerGroupSetting.IccServerGroupInfoList(iCount)
             Select Case iccSrvGroupInfo.EditFlag
-                Case EEditFlag.None, EEditFlag.Modified, EEditFlag.Added
+                Case EEditFlag.Registered, EEditFlag.Modified, EEditFlag.Added
                     iccSrvGroupInfo.EditFlag = EEditFlag.Modified
                     iccSrvGroupInfo.IsEntryInfo = True
                 Case EEditFlag.Deleted
@@ -911,7 +906,7 @@ Partial Public Class CLocalFileConctol
                     iccSrvGroupInfo = New DataObjectV613.Device.UserAuth.Parameter.CIccServerGroupInfo With {
                     .Index = iccSrvGroupInfo.Index,
                     .IsEntryInfo = False,
-                    .EditFlag = EEditFlag.Cleared
+                    .EditFlag = EEditFlag.NotRegistered
                     }
             End Select
             _Device.DeviceData.Authentication.AuthSetting.ServerGroupSetting.IccServerGroupInfoList(iCount) = iccSrvGroupInfo
@@ -920,7 +915,7 @@ Partial Public Class CLocalFileConctol
         For iCount As Integer = 0 To _Device.DeviceData.Authentication.AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList.Count - 1
             Dim iccSrvGroupServerInfo = _Device.DeviceData.Authentication.AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList(iCount)
             Select Case iccSrvGroupServerInfo.EditFlag
-                Case EEditFlag.None, EEditFlag.Modified, EEditFlag.Added
+                Case EEditFlag.Registered, EEditFlag.Modified, EEditFlag.Added
                     iccSrvGroupServerInfo.EditFlag = EEditFlag.Modified
                     iccSrvGroupServerInfo.IsEntryInfo = True
                 Case EEditFlag.Deleted
@@ -928,7 +923,7 @@ Partial Public Class CLocalFileConctol
                     iccSrvGroupServerInfo = New DataObjectV613.Device.UserAuth.Parameter.CIccServerGroupServerInfo With {
                     .Index = iccSrvGroupServerInfo.Index,
                     .IsEntryInfo = False,
-                    .EditFlag = EEditFlag.Cleared
+                    .EditFlag = EEditFlag.NotRegistered
                     }
             End Select
             _Device.DeviceData.Authentication.AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList(iCount) = iccSrvGroupServerInfo
@@ -937,7 +932,7 @@ Partial Public Class CLocalFileConctol
         For iCount As Integer = 0 To _Device.DeviceData.Authentication.AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList.Count - 1
             Dim simpleServerGroup = _Device.DeviceData.Authentication.AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList(iCount)
             Select Case simpleServerGroup.EditFlag
-                Case EEditFlag.None, EEditFlag.Modified, EEditFlag.Added
+                Case EEditFlag.Registered, EEditFlag.Modified, EEditFlag.Added
                     simpleServerGroup.EditFlag = EEditFlag.Modified
                     simpleServerGroup.IsEntryInfo = True
                 Case EEditFlag.Deleted
@@ -945,7 +940,7 @@ Partial Public Class CLocalFileConctol
                     simpleServerGroup = New DataObjectV613.Device.UserAuth.Parameter.CSimpleServerGroupInfo With {
                         .Index = simpleServerGroup.Index,
                         .IsEntryInfo = False,
-                        .EditFlag = EEditFlag.Cleared
+                        .EditFlag = EEditFlag.NotRegistered
                     }
             End Select
             _Device.DeviceData.Authentication.AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList(iCount) = simpleServerGroup
@@ -954,7 +949,7 @@ Partial Public Class CLocalFileConctol
         For iCount As Integer = 0 To _Device.DeviceData.Authentication.AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList.Count - 1
             Dim srvGroupServerInfo = _Device.DeviceData.Authentication.AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList(iCount)
             Select Case srvGroupServerInfo.EditFlag
-                Case EEditFlag.None, EEditFlag.Modified, EEditFlag.Added
+                Case EEditFlag.Registered, EEditFlag.Modified, EEditFlag.Added
                     srvGroupServerInfo.EditFlag = EEditFlag.Modified
                     srvGroupServerInfo.IsEntryInfo = True
                 Case EEditFlag.Deleted
@@ -962,7 +957,7 @@ Partial Public Class CLocalFileConctol
                     srvGroupServerInfo = New DataObjectV613.Device.UserAuth.Parameter.CSimpleServerGroupServerInfo With {
                     .Index = srvGroupServerInfo.Index,
                     .IsEntryInfo = False,
-                    .EditFlag = EEditFlag.Cleared
+                    .EditFlag = EEditFlag.NotRegistered
                    }
             End Select
             _Device.DeviceData.Authentication.AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList(iCount) = srvGroupServerInfo
@@ -979,7 +974,7 @@ Partial Public Class CLocalFileConctol
 
         ' The container is built from Device, which refers to the same object as _Device, so it
         ' sees every change made above.
-        Dim container As CCommonBackupContainer = CBackupDataFactory.CreateBackupContainer(ConvertDeviceManagementInfo(_DeviceManagementInfo), Device)
+        Dim container As CCommonBackupContainer = CBackupDataFactory.CreateBackupContainer(CConvertUtil.ConvertDeviceManagementInfo(_DeviceManagementInfo), Device)
 
         ' The folder path and file name are joined by plain concatenation, so _DataFolderPath must
         ' already end with a path separator.

@@ -175,6 +175,10 @@ Namespace GUI.Main
                         .mnuEditPaste.Enabled = False
                         .mnuEditSearch.Enabled = False
 
+#If IT5PH42PLUGIN Then
+                    ' (IT5Ph42's tree names the box and fax-line nodes otherwise; the nodes listed here get what Case Else gives.)
+                    Case CiOpPh20PluginTypes.FunctionTreeNodeType.AddressRootType
+#Else
                     Case CiOpPh20PluginTypes.FunctionTreeNodeType.AddressRootType, _
                          CiOpPh20PluginTypes.FunctionTreeNodeType.BoxRootType, _
                          CiOpPh20PluginTypes.FunctionTreeNodeType.AdminOnLineSupportType, _
@@ -210,6 +214,7 @@ Namespace GUI.Main
                          CiOpPh20PluginTypes.FunctionTreeNodeType.AdminTcpSocketType, _
                          CiOpPh20PluginTypes.FunctionTreeNodeType.AdminTimeCompensationType, _
                          CiOpPh20PluginTypes.FunctionTreeNodeType.AdminAll
+#End If
 
                         '-------------------------------------------------------------
                         '   アドレス帳
