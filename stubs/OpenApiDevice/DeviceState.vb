@@ -8,8 +8,8 @@
 '     the RequestItem it names ("" without one), keeping the fields of the kept setting it leaves
 '     out; a Get returns what is stored for each RequestItem;
 '   - a list family (attributes List = the entry's element, Key = its key element) holds entries:
-'     a Set adds or replaces entries by key (with CreateCondition/Auto it numbers them itself and
-'     answers the numbers), a Get returns them filtered by its *ListCondition and
+'     a Set adds or replaces entries by key and answers their keys (with CreateCondition/Auto it
+'     numbers them itself), a Get returns them filtered by its *ListCondition and
 '     paged by OffsetRange Start (1-based) and Length (a condition field "All" selects every kind),
 '     a Delete removes one by key or all (AllItem), a Clear sets the Count elements of one or all
 '     to 0; a message whose family has no element of its own uses the family whose List it names;
@@ -270,8 +270,8 @@ Public Class DeviceState
                     Dim key As XmlNode = copy.SelectSingleNode(keyName)
                     If key Is Nothing Then key = copy.AppendChild(m_Data.CreateElement(keyName))
                     key.InnerText = (number + 1).ToString()
-                    reply.Content.Add(MakeElement(keyName, key.InnerText))
                 End If
+                reply.Content.Add(MakeElement(keyName, TextOf(copy, keyName)))
                 Dim existing As XmlNode = FindEntry(group, keyName, TextOf(copy, keyName))
                 If existing Is Nothing Then
                     group.AppendChild(copy)

@@ -325,5 +325,22 @@ Public Class Plugin038Tests
         Dim reopened As FDeviceView = Open(NewPlugin())
         Assert.Equal({"Sales", "Support", "Accounts", "Old office", "Old desk"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
     End Sub
+    <Fact>
+    Public Sub AuthSettingsRestoredThroughTheWizardAreWrittenAndReportedDone()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim users As IEnumerable(Of String) = view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName).ToList()
+        ShowFunction(view, CGartaLiaTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+
+        ' The wizard: its confirm page, then (the write done) its result page.
+        Dim results As New List(Of String)
+        Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_6"),
+                                                 Sub(dialog) results.AddRange(dialog.Controls.Find("lblResult_No", True).Select(Function(c) c.Text)))
+        Assert.Equal({"AuthRestoreWizard", "AuthRestoreWizard"}, asked)
+        Assert.NotEqual(Library.CResource.GetResource("Message_WriteError", "", ""), Assert.Single(results))
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal(users, reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName))
+        Assert.Contains("Office", reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Select(Function(t) t.TrackSetting.TrackName))
+    End Sub
 
 End Class

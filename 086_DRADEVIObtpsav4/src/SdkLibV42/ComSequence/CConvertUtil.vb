@@ -74,10 +74,10 @@ Public Class CConvertUtil
         Dim list As New DRADEVIO.bt.psa.v4.BackupV42.MfpData.DeviceManagement.CAccessPermissionCollection()
         Dim item As DRADEVIO.bt.psa.v4.BackupV42.MfpData.DeviceManagement.CAccessPermission
         For i As Integer = 0 To sourceList.Count - 1
+            ' The program passes a permission for every function; BackupV42 names fewer, and the others have no place here.
+            If Not [System].Enum.IsDefined(GetType(CEnumDefine.EFunction), sourceList.Item(i).FunctionKind.ToString()) Then Continue For
             item = New DRADEVIO.bt.psa.v4.BackupV42.MfpData.DeviceManagement.CAccessPermission()
-            ' The enum is matched by member name, not numeric value, and Enum.Parse throws if the
-            ' name does not exist in the target enum. A value with no name, such as 99, turns into
-            ' the text "99", and Parse yields 99.
+            ' The enum is matched by member name, not numeric value.
             item.FunctionKind = DirectCast([System].Enum.Parse(GetType(CEnumDefine.EFunction), sourceList.Item(i).FunctionKind.ToString()), CEnumDefine.EFunction)
             item.HavePermission = sourceList.Item(i).HavePermission
             list.Add(item)
@@ -98,6 +98,8 @@ Public Class CConvertUtil
         Dim list As New DRADEVIO.bt.psa.v4.BackupV42.MfpData.DeviceManagement.CLoadConfigCollection()
         Dim item As DRADEVIO.bt.psa.v4.BackupV42.MfpData.DeviceManagement.CLoadConfig
         For i As Integer = 0 To sourceList.Count - 1
+            ' The program passes a LoadConfig for every function; BackupV42 names fewer, and the others have no place here.
+            If Not [System].Enum.IsDefined(GetType(CEnumDefine.EFunction), sourceList.Item(i).FunctionKind.ToString()) Then Continue For
             item = New DRADEVIO.bt.psa.v4.BackupV42.MfpData.DeviceManagement.CLoadConfig()
             ' FunctionKind is converted by name, the same way as in the permission list, so both
             ' enums must keep matching member names.
