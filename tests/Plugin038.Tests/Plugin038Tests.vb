@@ -228,7 +228,16 @@ Public Class Plugin038Tests
         Dim plugin As CGartaLia = NewPlugin()
         Dim view As FDeviceView = Open(plugin)
         Dim backup As String = Path.Combine(m_Folder, "backup.bin")
-        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, backup, "backup-key"))
+        ' File > Export > All: the file, then its key twice.
+        Answering(Sub() ClickMenu(view, "MenuItem_0_4_3"),
+                  Sub(dialog)
+                      TypeFileName(dialog, backup)
+                      If dialog.Name = "FInputCryptoKey" Then
+                          Find(Of TextBox)(dialog, "txtPassword").Text = "backup-key"
+                          Find(Of TextBox)(dialog, "txtPasswordConfirm").Text = "backup-key"
+                      End If
+                  End Sub)
+        Assert.True(File.Exists(backup))
         Dim abbrView As Form = ShowFunction(view, CGartaLiaTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
         Find(Of ListView)(abbrView, "lstAbbr").Items(1).Selected = True
         Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(), Sub(dialog) Find(Of TextBox)(dialog, "txtName").Text = "Service desk")

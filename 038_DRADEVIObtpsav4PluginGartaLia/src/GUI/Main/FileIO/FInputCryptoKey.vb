@@ -1,7 +1,7 @@
 Namespace GUI.Main.FileIO
     ''' <summary>
-    ''' Asks for the crypto key of a backup file (*.bin) that the import opens: the key, and when
-    ''' EnableConfirm is set, the key again. OK hands back the key in Key.
+    ''' Asks for the crypto key of a backup file (*.bin) that the export writes or the import opens: the
+    ''' key, and when EnableConfirm is set (the export), the key again. OK hands back the key in Key.
     ''' </summary>
     Public Class FInputCryptoKey
         Inherits System.Windows.Forms.Form
