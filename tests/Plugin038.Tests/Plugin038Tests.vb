@@ -346,6 +346,8 @@ Public Class Plugin038Tests
                                                  Sub(dialog) results.AddRange(dialog.Controls.Find("lblResult_No", True).Select(Function(c) c.Text)))
         Assert.Equal({"AuthRestoreWizard", "AuthRestoreWizard"}, asked)
         Assert.NotEqual(Library.CResource.GetResource("Message_WriteError", "", ""), Assert.Single(results))
+        ' The window shows the device's users as loaded: nothing to write.
+        Assert.All(view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Where(Function(u) u.AuthUserSetting.UserType = "User"), Sub(u) Assert.Equal(CEnumDefine.EEditFlag.Registered, u.EditFlag))
 
         Dim reopened As FDeviceView = Open(NewPlugin())
         Assert.Equal(users, reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName))

@@ -383,9 +383,7 @@ Namespace GUI.Main
             End If
             Dim control As New AuthRestore.AuthRestoreControl(Me.TargetDeviceManagementInfo, device, Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath, import.bDeviceConflict, import.CanUseAuthDevice)
             If Not control.Execute() Then Return
-            Me.TargetDeviceManagementInfo = control.ResultManagementInfo
-            Me.TargetDevice = control.ResultDevice
-            BuildFunctionTree()
+            ShowRestored(control)
         End Sub
 
         ''' <summary>
@@ -395,8 +393,21 @@ Namespace GUI.Main
         Private Sub RestoreAuthSetting(ByVal sender As Object, ByVal e As EventArgs) Handles mnuAuthRestore.Click
             Dim control As New AuthRestore.AuthRestoreControl(Me.TargetDeviceManagementInfo, Me.TargetDevice, Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath, False, True)
             If Not control.Execute() Then Return
+            ShowRestored(control)
+        End Sub
+
+        ''' <summary>
+        ''' Shows what the device holds after the auth restore, prepared as a load prepares it
+        ''' (defaults and validation on B02, then DeviceData and B01 taken from it).
+        ''' </summary>
+        Private Sub ShowRestored(ByVal control As AuthRestore.AuthRestoreControl)
+            Dim device As DataObjectV42.CDevice = control.ResultDevice
+            Utility.CCommon.SettingDefaultCollection(device.DeviceDataB02)
+            Utility.CCommon.AllValidator(device.DeviceDataB02, device)
+            device.DeviceData = device.DeviceDataB02.Copy
+            device.DeviceDataB01 = device.DeviceDataB02.Copy
             Me.TargetDeviceManagementInfo = control.ResultManagementInfo
-            Me.TargetDevice = control.ResultDevice
+            Me.TargetDevice = device
             BuildFunctionTree()
         End Sub
 
