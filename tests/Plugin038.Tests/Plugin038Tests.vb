@@ -261,6 +261,32 @@ Public Class Plugin038Tests
     End Sub
 
     <Fact>
+    Public Sub AuthSettingsOfABackupFileAreRestoredThroughTheWizard()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim backup As String = Path.Combine(m_Folder, "backup.bin")
+        Dim typeKey As Action(Of Form) = Sub(dialog)
+                                             TypeFileName(dialog, backup)
+                                             For Each name As String In {"txtPassword", "txtPasswordConfirm"}
+                                                 For Each box As Control In dialog.Controls.Find(name, True)
+                                                     box.Text = "backup-key"
+                                                 Next
+                                             Next
+                                         End Sub
+        Answering(Sub() ClickMenu(view, "MenuItem_0_4_3"), typeKey)
+
+        ' File > Import > From a file (all) (on the address nodes): the file, its key, then the wizard's pages.
+        ShowFunction(view, CGartaLiaTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Dim results As New List(Of String)
+        Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_3_1"),
+                                                 Sub(dialog)
+                                                     typeKey(dialog)
+                                                     results.AddRange(dialog.Controls.Find("lblResult_No", True).Select(Function(c) c.Text))
+                                                 End Sub)
+        Assert.Equal({"FInputCryptoKey", "AuthRestoreWizard", "AuthRestoreWizard"}, asked.Skip(asked.IndexOf("FInputCryptoKey")))
+        Assert.NotEqual(Library.CResource.GetResource("Message_WriteError", "", ""), Assert.Single(results))
+    End Sub
+
+    <Fact>
     Public Sub CertificateLoadedThroughTheSMimeButtonFillsTheEntrysSMimeDataAndAddress()
         ' The e-mail page of a program key, as the key's editor sets it up: no certificate yet.
         Dim page As New GUI.Setting.Address.UserControl.UCtlEmail
