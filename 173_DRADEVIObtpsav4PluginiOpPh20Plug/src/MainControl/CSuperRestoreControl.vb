@@ -1,7 +1,7 @@
-' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined: its load names it under GUI.Main.SuperRestore.
+' Plug-ins 176 and 171 compile this file too, with IT5PH42PLUGIN or ICARUSPH10PLUGIN defined: their loads name it under GUI.Main.SuperRestore.
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 
-#If IT5PH42PLUGIN Then
+#If IT5PH42PLUGIN OrElse ICARUSPH10PLUGIN Then
 Namespace GUI.Main.SuperRestore
 #Else
 Namespace MainControl.SuperRestore

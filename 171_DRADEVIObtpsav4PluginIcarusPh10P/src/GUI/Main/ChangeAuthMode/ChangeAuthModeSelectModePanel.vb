@@ -480,7 +480,7 @@ Public Class ChangeAuthModeSelectModePanel
     ''' EnableNext is always True, so the real gate is here. The message shown is whichever one was
     ''' set last, either for no selection or for the VendorKM restriction.
     ''' </summary>
-    Public Function DoNext(ByVal strMessageBoxTitle As String) As Boolean
+    Public Function DoNext(ByVal strMessageBoxTitle As String) As Boolean Implements IWizardPanel.DoNext
         If m_NextEnable = True Then
 
             Return True

@@ -70,7 +70,7 @@ Public Class ChangeAuthModeWriteStartPanel
         End Set
     End Property
 
-    Public Event OnButtonEnableChanged(ByVal EnableNext As Boolean, ByVal EnableBack As Boolean, ByVal EnableCancel As Boolean) Implements IWizardPanel.OnButtonEnableChanged
+    Public Event OnButtonEnableChanged() Implements IWizardPanel.OnButtonEnableChanged
 
     Private Sub myInit()
         ' WizardSetting must be assigned before Load, or this line throws NullReferenceException.
