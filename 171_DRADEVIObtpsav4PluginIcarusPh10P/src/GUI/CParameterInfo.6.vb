@@ -187,7 +187,7 @@ Namespace GUI
       ' The view slot stays Nothing until that view exists, so there is nothing to refresh before
       ' then.
       If myAbstractMfpView(TreeItem_AuthLdapCardInformationWriteSetting) IsNot Nothing Then
-        CType(myAbstractMfpView(TreeItem_AuthLdapCardInformationWriteSetting), MfpAuthLdapCardInformationWriteSetting).Refrash()
+        CallByName(myAbstractMfpView(TreeItem_AuthLdapCardInformationWriteSetting), "Refrash", CallType.Method)
       End If
     End Sub
 
@@ -324,13 +324,13 @@ Namespace GUI
 
       ' Sub-items are reviewed only after node texts are set, and only for views already created.
       If myAbstractMfpView(TreeItem_PowerManageRoot) IsNot Nothing Then
-        CType(myAbstractMfpView(TreeItem_PowerManageRoot), MfpPawerManageInfo).ReviewSubItem()
+        CallByName(myAbstractMfpView(TreeItem_PowerManageRoot), "ReviewSubItem", CallType.Method)
       End If
       If myAbstractMfpView(TreeItem_IpFilterRoot) IsNot Nothing Then
-        CType(myAbstractMfpView(TreeItem_IpFilterRoot), MfpIPFilteringInfo).ReviewSubItem()
+        CallByName(myAbstractMfpView(TreeItem_IpFilterRoot), "ReviewSubItem", CallType.Method)
       End If
       If myAbstractMfpView(TreeItem_Ipv6FilterRoot) IsNot Nothing Then
-        CType(myAbstractMfpView(TreeItem_Ipv6FilterRoot), MfpIPv6FilteringInfo).ReviewSubItem()
+        CallByName(myAbstractMfpView(TreeItem_Ipv6FilterRoot), "ReviewSubItem", CallType.Method)
       End If
     End Sub
 
