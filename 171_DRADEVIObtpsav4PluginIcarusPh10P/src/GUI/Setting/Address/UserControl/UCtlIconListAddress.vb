@@ -97,35 +97,35 @@ Public Class UCtlIconListAddress
             Select Case .EditFlag
                 ' The edit state wins over the send type. An empty or deleted entry shows its
                 ' state icon whatever its send mode.
-                Case Common.CEnumDefine.EEditFlag.NO_ENTRY
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NO_ENTRY
                     intRet = IMAGE_INDEX_NO_ENTRY
-                Case Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete
                     '　DELETE
                     intRet = IMAGE_INDEX_DELETE
                 Case Else
                     Select Case .WhatIsMySendMode
-                        Case Common.CEnumDefine.SendModeType.SMB
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.SMB
                             intRet = IMAGE_INDEX_Smb
-                        Case Common.CEnumDefine.SendModeType.FTP
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.FTP
                             intRet = IMAGE_INDEX_Ftp
-                        Case Common.CEnumDefine.SendModeType.WebDav
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.WebDav
                             intRet = IMAGE_INDEX_AbbrWebDav
-                        Case Common.CEnumDefine.SendModeType.IFAX
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.IFAX
                             intRet = IMAGE_INDEX_Ifax
-                        Case Common.CEnumDefine.SendModeType.EMAIL
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.EMAIL
                             intRet = IMAGE_INDEX_Email
-                        Case Common.CEnumDefine.SendModeType.FACSIMILE
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.FACSIMILE
                             intRet = IMAGE_INDEX_Fax
-                        Case Common.CEnumDefine.SendModeType.BOX
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.BOX
                             intRet = IMAGE_INDEX_Box
                         ' Sub-address and PIN entries have no icon of their own and show as empty.
-                        Case Common.CEnumDefine.SendModeType.SUBCODE
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.SUBCODE
                             intRet = IMAGE_INDEX_NO_ENTRY
-                        Case Common.CEnumDefine.SendModeType.PIN_NUMBER
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.PIN_NUMBER
                             intRet = IMAGE_INDEX_NO_ENTRY
-                        Case Common.CEnumDefine.SendModeType.ABBR_SIP_FACSIMILE
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.ABBR_SIP_FACSIMILE
                             intRet = IMAGE_INDEX_AbbrSipFax '短縮Sipファクス
-                        Case Common.CEnumDefine.SendModeType.ABBR_IP_ADDRESS_FACSIMILE
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.ABBR_IP_ADDRESS_FACSIMILE
                             intRet = IMAGE_INDEX_AbbrIPAddressFax '短縮IPアドレスファクス
                         ' For address entries, PROGRAMME and GROUP fall here and get the empty
                         ' icon. Only program keys map them.
@@ -154,9 +154,9 @@ Public Class UCtlIconListAddress
 
             '　項目毎のEditFlag値によりチェック
             Select Case .EditFlag
-                Case Common.CEnumDefine.EEditFlag.NO_ENTRY
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NO_ENTRY
                     intRet = IMAGE_INDEX_NO_ENTRY
-                Case Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete
                     '　DELETE
                     intRet = IMAGE_INDEX_DELETE
 
@@ -183,40 +183,40 @@ Public Class UCtlIconListAddress
         With objProgramKey
             '　項目毎のEditFlag値によりチェック
             Select Case .EditFlag
-                Case Common.CEnumDefine.EEditFlag.NO_ENTRY
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NO_ENTRY
                     intRet = IMAGE_INDEX_NO_ENTRY
-                Case Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete
                     '　DELETE
                     intRet = IMAGE_INDEX_DELETE
                 Case Else
                     Select Case .WhatIsMySendMode
-                        Case Common.CEnumDefine.SendModeType.SMB
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.SMB
                             intRet = IMAGE_INDEX_Smb
-                        Case Common.CEnumDefine.SendModeType.FTP
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.FTP
                             intRet = IMAGE_INDEX_Ftp
-                        Case Common.CEnumDefine.SendModeType.WebDav
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.WebDav
                             intRet = IMAGE_INDEX_ProgramWebDav
-                        Case Common.CEnumDefine.SendModeType.IFAX
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.IFAX
                             intRet = IMAGE_INDEX_Ifax
-                        Case Common.CEnumDefine.SendModeType.EMAIL
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.EMAIL
                             intRet = IMAGE_INDEX_Email
-                        Case Common.CEnumDefine.SendModeType.FACSIMILE
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.FACSIMILE
                             intRet = IMAGE_INDEX_Fax
-                        Case Common.CEnumDefine.SendModeType.BOX
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.BOX
                             intRet = IMAGE_INDEX_Box
-                        Case Common.CEnumDefine.SendModeType.SUBCODE
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.SUBCODE
                             intRet = IMAGE_INDEX_NO_ENTRY
                         ' Unlike address entries, a PIN entry on a program key shows the program
                         ' not-registered icon (16), not the plain empty one (0).
-                        Case Common.CEnumDefine.SendModeType.PIN_NUMBER
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.PIN_NUMBER
                             intRet = IMAGE_INDEX_ProgramNO_ENTRY 'プログラム未登録
-                        Case Common.CEnumDefine.SendModeType.PROGRAMME
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.PROGRAMME
                             intRet = IMAGE_INDEX_ProgramAbbr
-                        Case Common.CEnumDefine.SendModeType.GROUP
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.GROUP
                             intRet = IMAGE_INDEX_ProgramGroup
-                        Case Common.CEnumDefine.SendModeType.ABBR_SIP_FACSIMILE
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.ABBR_SIP_FACSIMILE
                             intRet = IMAGE_INDEX_ProgramSipFax 'プログラムSipファクス
-                        Case Common.CEnumDefine.SendModeType.ABBR_IP_ADDRESS_FACSIMILE
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.ABBR_IP_ADDRESS_FACSIMILE
                             intRet = IMAGE_INDEX_ProgramIPAddressFax 'プログラムIPアドレスファクス
                         ' Unlisted send modes, including enum values added later, show the empty
                         ' icon instead of failing.
