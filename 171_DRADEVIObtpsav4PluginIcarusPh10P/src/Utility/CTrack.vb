@@ -96,7 +96,7 @@ Public Class CTrack
 	''' <param name="objTrackCollection">一覧のトラック情報</param>
 	''' <param name="strErrorResource">エラーリソース名</param>
 	''' <returns>True:正常　False:異常</returns>
-	Public Shared Function Validator(ByVal objAuthSetting As CAuthSetting, _
+	Public Shared Function Validator(ByVal objAuthSetting As DataObjectV65.Device.UserAuth.CAuthSetting, _
 	ByVal objSecurity As DRADEVIO.bt.psa.v4.DataObjectV65.Device.AdminSetting.Permanent.CSecurity, _
 	ByRef objTrackInfo As CTrackInfo, _
 	ByVal intListIndex As Integer, _
@@ -151,7 +151,7 @@ Public Class CTrack
 	''' <param name="objSecurity">セキュリティ情報</param>
 	''' <param name="objTrackCollection">一覧のトラック情報</param>
 	''' <param name="IsMonochrome">モノクロ機かどうか</param>
-	Public Shared Sub ImportDataValidator(ByVal objAuthSetting As CAuthSetting, _
+	Public Shared Sub ImportDataValidator(ByVal objAuthSetting As DataObjectV65.Device.UserAuth.CAuthSetting, _
 	ByVal objSecurity As DRADEVIO.bt.psa.v4.DataObjectV65.Device.AdminSetting.Permanent.CSecurity, _
 	ByVal objTrackCollection As CTrackInfoCollection, _
 	ByVal IsMonochrome As Boolean _
@@ -189,7 +189,7 @@ Public Class CTrack
 	''' <param name="objTrackCollection">一覧のトラック情報</param>
 	''' <param name="objOriginalTrackCollection">元データのトラック情報</param>
 	''' <param name="IsMonochrome">モノクロ機かどうか</param>
-	Public Shared Sub AllValidator(ByVal objAuthSetting As CAuthSetting, _
+	Public Shared Sub AllValidator(ByVal objAuthSetting As DataObjectV65.Device.UserAuth.CAuthSetting, _
 	ByVal objSecurity As DRADEVIO.bt.psa.v4.DataObjectV65.Device.AdminSetting.Permanent.CSecurity, _
 	ByVal objTrackCollection As CTrackInfoCollection, _
 	ByVal objOriginalTrackCollection As CTrackInfoCollection, _

@@ -84,7 +84,7 @@ Namespace Utility
         ''' <remarks></remarks>
         Public Shared Function Validator(ByRef objUserInfo As CUserInfo, _
                                          ByVal objSecurity As CSecurity, _
-                                         ByVal objAuthSetting As CAuthSetting, _
+                                         ByVal objAuthSetting As DataObjectV65.Device.UserAuth.CAuthSetting, _
                                          ByVal intListIndex As Integer, _
                                          ByVal objUserCollection As CUserInfoCollection, _
                                          ByVal objTrackCollection As CTrackInfoCollection, _
@@ -354,7 +354,7 @@ Namespace Utility
         ''' <remarks></remarks>
         Public Shared Sub ImportDataValidator(ByVal objUserCollection As CUserInfoCollection, _
                                               ByVal objSecurity As CSecurity, _
-                                              ByVal objAuthSetting As CAuthSetting, _
+                                              ByVal objAuthSetting As DataObjectV65.Device.UserAuth.CAuthSetting, _
                                               ByVal objTrackCollection As CTrackInfoCollection, _
                                               ByVal blnDoTrackSetting As Boolean, _
                                               ByVal objDeviceInfo As CAuthDeviceSetting, _
@@ -396,7 +396,7 @@ Namespace Utility
         ''' <remarks></remarks>
         Public Shared Sub AllValidator(ByVal objUserCollection As CUserInfoCollection, _
                                        ByVal objSecurity As CSecurity, _
-                                       ByVal objAuthSetting As CAuthSetting, _
+                                       ByVal objAuthSetting As DataObjectV65.Device.UserAuth.CAuthSetting, _
                                        ByVal objTrackCollection As CTrackInfoCollection, _
                                        ByVal blnDoTrackSetting As Boolean, _
                                        ByVal objDeviceInfo As CAuthDeviceSetting, _
@@ -429,7 +429,7 @@ Namespace Utility
         ''' <param name="objDeviceInfo">MFP認証設定</param>
         ''' <param name="IsMonochrome">白黒限定かどうか</param>
         ''' <remarks></remarks>
-        Public Shared Sub AllValidator(ByVal objAuthSetting As CAuthSetting, _
+        Public Shared Sub AllValidator(ByVal objAuthSetting As DataObjectV65.Device.UserAuth.CAuthSetting, _
                                        ByVal objSecurity As CSecurity, _
                                        ByVal objTrackCollection As CTrackInfoCollection, _
                                        ByVal blnDoTrackSetting As Boolean, _
@@ -483,7 +483,7 @@ Namespace Utility
         Public Shared Function IsDuplicate(ByVal objUserInfo As CUserInfo, _
                                            ByVal intListIndex As Integer, _
                                            ByVal objUserDataCollection As CUserInfoCollection, _
-                                           ByVal objAuthSetting As CAuthSetting) As Boolean
+                                           ByVal objAuthSetting As DataObjectV65.Device.UserAuth.CAuthSetting) As Boolean
             ' True if another live user in the list has the same non-empty name. Pass -1 for
             ' intListIndex to compare against every entry. Unlike Validator, entries with a server
             ' name are included.
@@ -525,7 +525,7 @@ Namespace Utility
                                     ByRef intErrorCount As Integer)
             ' The empty count is the maximum minus entries and errors.
             Dim objUserInfo As CUserInfo
-            Dim objAuthSetting As CAuthSetting
+            Dim objAuthSetting As DataObjectV65.Device.UserAuth.CAuthSetting
             intMaxCount = GetMaxCount(objAuthentication)
 
             ' With "DeviceAndExtServer", the maximum is the number of users assigned to the
@@ -1082,7 +1082,7 @@ Namespace Utility
         Public Shared Function IsDuplicate_IcCard(ByVal objUserInfo As CUserInfo, _
                                            ByVal intListIndex As Integer, _
                                            ByVal objUserDataCollection As CUserInfoCollection, _
-                                           ByVal objAuthSetting As CAuthSetting) As Boolean
+                                           ByVal objAuthSetting As DataObjectV65.Device.UserAuth.CAuthSetting) As Boolean
             ' True if another live user using context authentication has the same non-empty card
             ' ID and the same card type. IDs are compared as stored, without the upper-casing
             ' Validator uses.

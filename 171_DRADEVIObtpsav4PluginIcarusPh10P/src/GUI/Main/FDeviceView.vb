@@ -311,7 +311,7 @@ Namespace GUI.Main
 
         Private Sub WriteToDevice(ByVal sender As Object, ByVal e As EventArgs) Handles btnWrite_AcsD.Click, mnuWriteToDevice.Click
             Dim result As Boolean
-            Dim control As New CMfpWriteControl(Me.TargetDeviceManagementInfo, Me.TargetDevice, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, False, Me)
+            Dim control As New CMfpWriteControl(Me.TargetDeviceManagementInfo, Me.TargetDevice, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, False, False, Me)
             Dim device As DataObjectV65.CDevice = control.WriteDeviceSetting(result)
             If result Then
                 Me.TargetDevice = device
@@ -339,7 +339,10 @@ Namespace GUI.Main
         Private Sub ImportFromBackupFile(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileImportAddress.Click
             Dim import As New FileIO.CFileImport(Me)
             Dim device As DataObjectV65.CDevice = Me.TargetDevice
-            If Not import.ExecuteImportAddress(device, Me.TargetDeviceManagementInfo, m_Plugin.HelpFolderPath, device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.DateTime.DeviceDate, device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Security.IsPkiMode) Then
+            ' The device's date, against which the imported certificates' expiry is checked.
+            Dim clock As DataObjectV65.Device.Common.CCommonTime = device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.DateTimeSetting.ComDateTime
+            Dim devDate As String = clock.Year & "/" & clock.Month & "/" & clock.Day
+            If Not import.ExecuteImportAddress(device, Me.TargetDeviceManagementInfo, m_Plugin.HelpFolderPath, devDate, device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Security.IsPkiMode) Then
                 If Not import.UserCancel Then
                     Dim msg As New CMessageBox(m_Plugin.MessageBoxTitle)
                     msg.ShowErrorMsg("Message_LoadError_DataConflict", "")
