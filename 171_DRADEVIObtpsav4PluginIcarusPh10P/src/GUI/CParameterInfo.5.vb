@@ -14,23 +14,23 @@ Namespace GUI
         ''' <returns></returns>
         ''' <remarks></remarks>
         Public Function GetStatusMessage(objEditFlag As CEnumDefine.EEditFlag) As String
-            ' Each edit flag maps to a fixed position in myEditModeString. edtRead returns an
+            ' Each edit flag maps to a fixed position in myEditModeString. NotRegistered returns an
             ' empty label, so read-only rows show no status, and position 3 is not read here. An
             ' unknown flag also gives "".
             Select Case (objEditFlag)
-                Case CEnumDefine.EEditFlag.edtInsert
+                Case CEnumDefine.EEditFlag.Appended
                     Return myEditModeString(0)
-                Case CEnumDefine.EEditFlag.edtUpdate
+                Case CEnumDefine.EEditFlag.Modified
                     Return myEditModeString(1)
-                Case CEnumDefine.EEditFlag.edtNone
+                Case CEnumDefine.EEditFlag.Deleted
                     Return myEditModeString(2)
-                Case CEnumDefine.EEditFlag.edtRead
+                Case CEnumDefine.EEditFlag.NotRegistered
                     Return ""
-                Case CEnumDefine.EEditFlag.edtDelete
+                Case CEnumDefine.EEditFlag.Registered
                     Return myEditModeString(4)
-                Case CEnumDefine.EEditFlag.edtFailed
+                Case CEnumDefine.EEditFlag.OnError
                     Return myEditModeString(5)
-                Case CEnumDefine.EEditFlag.edtWellUsed
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return myEditModeString(6)
                 Case Else
                     Return ""

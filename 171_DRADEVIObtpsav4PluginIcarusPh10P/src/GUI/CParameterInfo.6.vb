@@ -220,7 +220,7 @@ Namespace GUI
       If myDeviceManagementInfo.LoadConfigList.ItemByFunction(DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine.EFunction.AdminSetting).DoLoad Then
         UpdateAdminTree(enmAdminEditFlag, objDevice)
       Else
-        enmAdminEditFlag = EEditFlag.NotEdited
+        enmAdminEditFlag = EEditFlag.Registered
       End If
       myFDeviceView.SetMenuEnabled()
       myAdminSettingEdited = IsAdminSettingEdited(enmAdminEditFlag)
@@ -247,7 +247,7 @@ Namespace GUI
       If myDeviceManagementInfo.LoadConfigList.ItemByFunction(DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine.EFunction.AdminSetting).DoLoad Then
         UpdateAdminTree(enmAdminEditFlag, objDevice)
       Else
-        enmAdminEditFlag = EEditFlag.NotEdited
+        enmAdminEditFlag = EEditFlag.Registered
       End If
       myFDeviceView.SetMenuEnabled()
       myAdminSettingEdited = IsAdminSettingEdited(enmAdminEditFlag)
@@ -275,10 +275,10 @@ Namespace GUI
       Dim j As Integer
 
       For i = 0 To UBound(FunctionValueArray)
-        If enmEditFlags(i) <> EEditFlag.NotSupported AndAlso FunctionNodeArray(i) IsNot Nothing Then
+        If enmEditFlags(i) <> EEditFlag.NotRegistered AndAlso FunctionNodeArray(i) IsNot Nothing Then
           objParentNode = FunctionNodeArray(i).Parent
           ' Every supported node walks all of its ancestors itself, so the result does not depend
-          ' on loop order. The precedence is OnError over Edited over NotEdited. NotSupported
+          ' on loop order. The precedence is OnError over Modified over Registered. NotRegistered
           ' ancestors are never changed.
           Do While objParentNode IsNot Nothing
             intParentIndex = NodeToIndex(CType(objParentNode.Tag, CIcarusPh10PluginTypes.FunctionTreeNodeType))
@@ -287,16 +287,16 @@ Namespace GUI
             If intParentIndex <> -1 Then
               Select Case enmEditFlags(intParentIndex)
                 Case EEditFlag.OnError
-                Case EEditFlag.Edited
+                Case EEditFlag.Modified
                   If enmEditFlags(i) = EEditFlag.OnError Then
                     enmEditFlags(intParentIndex) = EEditFlag.OnError
                   End If
-                Case EEditFlag.NotEdited
+                Case EEditFlag.Registered
                   Select Case enmEditFlags(i)
                     Case EEditFlag.OnError
                       enmEditFlags(intParentIndex) = EEditFlag.OnError
-                    Case EEditFlag.Edited
-                      enmEditFlags(intParentIndex) = EEditFlag.Edited
+                    Case EEditFlag.Modified
+                      enmEditFlags(intParentIndex) = EEditFlag.Modified
                   End Select
               End Select
             End If
@@ -306,11 +306,11 @@ Namespace GUI
       Next
 
       For j = 0 To UBound(FunctionValueArray)
-        If enmEditFlags(j) <> EEditFlag.NotSupported Then
+        If enmEditFlags(j) <> EEditFlag.NotRegistered Then
           Select Case enmEditFlags(j)
-            Case EEditFlag.NotEdited
+            Case EEditFlag.Registered
               SetNodeText(NodeType.Normal, j)
-            Case EEditFlag.Edited
+            Case EEditFlag.Modified
               SetNodeText(NodeType.Edited, j)
             Case EEditFlag.OnError
               SetNodeText(NodeType.OnError, j)

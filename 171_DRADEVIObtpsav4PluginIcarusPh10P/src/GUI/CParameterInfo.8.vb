@@ -154,7 +154,7 @@ Namespace GUI
         End Sub
         ''' <summary>エラー有無（認証設定）</summary>
         Private Function IsAuthSettingError() As Boolean
-            ' Error wins over edited: UpdateAuthTree asks IsAuthSettingEdited only when this
+            ' OnError wins over edited: UpdateAuthTree asks IsAuthSettingEdited only when this
             ' returns False. Only direct flags are checked. Nodes 96, 98 and 99 count only through
             ' the copies made into 89, 70 and 71 earlier in UpdateAuthTree.
             If myIsErrorNode(4) = True Then Return True
@@ -673,10 +673,10 @@ Namespace GUI
         End Function
         ''' <summary>エラー・変更有無（管理者）</summary>
         Private Function IsAdminSettingError(ByVal enmEditFlag As DataObjectV65.Device.Common.CEnumDefine.EEditFlag) As Boolean
-            ' Treats Unchangeable the same as Error. Every other flag value, including any added
+            ' Treats OnErrorDuplicate the same as OnError. Every other flag value, including any added
             ' to the enum later, returns False.
             Select Case enmEditFlag
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.[Error], DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Unchangeable
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnError, DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return True
                 Case Else
                     Return False

@@ -30,13 +30,13 @@ Namespace GUI
         ''' <remarks></remarks>
         Private Function IsAdminSettingEdited(ByVal enmEditFlag As Device.Common.CEnumDefine.EEditFlag) As Boolean
 
-            ' Returns True for NOT_EDITED, FOR_MAINTENANCE and FOR_PPD, and False for every other
+            ' Returns True for Appended, Modified and Deleted, and False for every other
             ' flag.
             Select Case enmEditFlag
 
-                Case Device.Common.CEnumDefine.EEditFlag.NOT_EDITED, _
-                         Device.Common.CEnumDefine.EEditFlag.FOR_MAINTENANCE, _
-                         Device.Common.CEnumDefine.EEditFlag.FOR_PPD
+                Case Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         Device.Common.CEnumDefine.EEditFlag.Modified, _
+                         Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return True
 
                 Case Else

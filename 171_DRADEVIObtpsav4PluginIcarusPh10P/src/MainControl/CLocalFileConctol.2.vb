@@ -306,7 +306,7 @@ Namespace MainControl
                         ' gives "045", and 2000 stays "2000", so the last entry is four digits
                         ' long.
                         CAbbr.AbbrNo = index.ToString("D3")
-                        CAbbr.EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Edit
+                        CAbbr.EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         .AbbrCollection.Add(CAbbr.Copy())
                     Next index
 
@@ -314,7 +314,7 @@ Namespace MainControl
                         Dim CGroupAbbr As DataObjectV65.Device.Address.CGroupAbbr = New DataObjectV65.Device.Address.CGroupAbbr
                         ' Same D3 padding: 1 to 100 give "001" to "100".
                         CGroupAbbr.GroupAbbrNo = index.ToString("D3")
-                        CGroupAbbr.EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Edit
+                        CGroupAbbr.EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         .GroupAbbrCollection.Add(CGroupAbbr.Copy())
                     Next index
 
@@ -322,7 +322,7 @@ Namespace MainControl
                         Dim CProgramKey As DataObjectV65.Device.Address.CProgramKey = New DataObjectV65.Device.Address.CProgramKey
                         ' Same D3 padding: 1 to 400 give "001" to "400".
                         CProgramKey.KeyNo = index.ToString("D3")
-                        CProgramKey.EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Edit
+                        CProgramKey.EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         .ProgramKeyCollection.Add(CProgramKey.Copy())
                     Next index
 
@@ -334,11 +334,11 @@ Namespace MainControl
                         newProgramPageName = New DataObjectV65.Device.Address.Parameter.CProgramPageName
                         newProgramPageName.Index = index.ToString()
                         ' Names run "PAGE1" to "PAGE34" and Index "1" to "34" without padding,
-                        ' unlike the D3 numbers above. Page entries use EditFlag Add, while the
-                        ' address entries above use Edit.
+                        ' unlike the D3 numbers above. Page entries use EditFlag Registered, while the
+                        ' address entries above use NotRegistered.
                         newProgramPageName.Name = "PAGE" & index.ToString()
                         newProgramPageName.IsEntry = True
-                        newProgramPageName.EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add
+                        newProgramPageName.EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
                         .ProgramPageNameInf.ProgramPageNameList.Add(newProgramPageName.Copy())
                     Next
 

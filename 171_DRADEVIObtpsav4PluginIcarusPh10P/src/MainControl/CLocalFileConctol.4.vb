@@ -56,11 +56,11 @@ Partial Public Class CLocalFileConctol
 
         'OLD_DATA v65
         For i As Integer = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1
-            ' This must run before the loop that turns NULL_REC and NOT_EDITED into EDIT_MODIFY,
+            ' This must run before the loop that turns Appended and Registered into Modified,
             ' since only entries still holding those flags get a box here.
             Dim abbr As DataObjectV65.Device.Address.CAbbr = _Device.DeviceData.Address.AbbrCollection(i)
             Select Case abbr.EditFlag
-                Case EEditFlag.NULL_REC, EEditFlag.NOT_EDITED '擬似SMB存在チェック
+                Case EEditFlag.Appended, EEditFlag.Registered '擬似SMB存在チェック
                     ' Entries with the same BoxMode.Name each get their own box. An entry that
                     ' already has a BoxID keeps it.
                     If abbr.SendConfiguration.AddressInfo.SendMode = "Box" AndAlso (abbr.SendConfiguration.AddressInfo.BoxMode.BoxID Is Nothing OrElse abbr.SendConfiguration.AddressInfo.BoxMode.BoxID.Equals("")) Then
@@ -84,7 +84,7 @@ Partial Public Class CLocalFileConctol
         For i As Integer = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1
             Dim program As DataObjectV65.Device.Address.CProgramKey = _Device.DeviceData.Address.ProgramKeyCollection(i)
             Select Case program.EditFlag
-                Case EEditFlag.NULL_REC, EEditFlag.NOT_EDITED '擬似SMB存在チェック
+                Case EEditFlag.Appended, EEditFlag.Registered '擬似SMB存在チェック
                     If program.SendConfiguration.AddressInfo.SendMode = "Box" AndAlso (program.SendConfiguration.AddressInfo.BoxMode.BoxID Is Nothing OrElse program.SendConfiguration.AddressInfo.BoxMode.BoxID.Equals("")) Then
                         '強制ボックスを作成してから、強制ボックスのIDを送信先に設定する
                         Dim box As DataObjectV65.Device.Box.CBoxInfo = New DataObjectV65.Device.Box.CBoxInfo()
@@ -105,18 +105,18 @@ Partial Public Class CLocalFileConctol
         For i As Integer = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1
             Dim abbr As DataObjectV65.Device.Address.CAbbr = _Device.DeviceData.Address.AbbrCollection(i)
             Select Case abbr.EditFlag
-                Case EEditFlag.NULL_REC, EEditFlag.NOT_EDITED '擬似SMB存在チェック
-                    ' Empty and unedited records are marked EDIT_MODIFY so every kept entry is
+                Case EEditFlag.Appended, EEditFlag.Registered '擬似SMB存在チェック
+                    ' Empty and unedited records are marked Modified so every kept entry is
                     ' written, not only those changed in the console.
-                    abbr.EditFlag = EEditFlag.EDIT_MODIFY
+                    abbr.EditFlag = EEditFlag.Modified
                     Plugin.IcarusPh10Plugin.Utility.CAddressSetting.UpdateSmbData(abbr.SendConfiguration.AddressInfo)
-                Case EEditFlag.EDIT_DELETE
+                Case EEditFlag.Deleted
                     'create new abbreviation
                     Dim newAbbr As DataObjectV65.Device.Address.CAbbr = New DataObjectV65.Device.Address.CAbbr()
                     newAbbr.AbbrNo = abbr.AbbrNo
-                    newAbbr.EditFlag = EEditFlag.DELETE
+                    newAbbr.EditFlag = EEditFlag.NotRegistered
                     ' A deleted entry is replaced by a blank record that keeps only AbbrNo and the
-                    ' DELETE flag. The write-back below is what puts this new object into the
+                    ' NotRegistered flag. The write-back below is what puts this new object into the
                     ' collection.
                     abbr = newAbbr
                 Case Else
@@ -127,12 +127,12 @@ Partial Public Class CLocalFileConctol
         For i As Integer = 0 To _Device.DeviceData.Address.GroupAbbrCollection.Count - 1
             Dim abbr As DataObjectV65.Device.Address.CGroupAbbr = _Device.DeviceData.Address.GroupAbbrCollection(i)
             Select Case abbr.EditFlag
-                Case EEditFlag.NULL_REC, EEditFlag.NOT_EDITED
-                    abbr.EditFlag = EEditFlag.EDIT_MODIFY
-                Case EEditFlag.EDIT_DELETE
+                Case EEditFlag.Appended, EEditFlag.Registered
+                    abbr.EditFlag = EEditFlag.Modified
+                Case EEditFlag.Deleted
                     Dim newAbbr As DataObjectV65.Device.Address.CGroupAbbr = New DataObjectV65.Device.Address.CGroupAbbr()
                     newAbbr.GroupAbbrNo = abbr.GroupAbbrNo
-                    newAbbr.EditFlag = EEditFlag.DELETE
+                    newAbbr.EditFlag = EEditFlag.NotRegistered
                     abbr = newAbbr
                 Case Else
             End Select
@@ -142,13 +142,13 @@ Partial Public Class CLocalFileConctol
         For i As Integer = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1
             Dim program As DataObjectV65.Device.Address.CProgramKey = _Device.DeviceData.Address.ProgramKeyCollection(i)
             Select Case program.EditFlag
-                Case EEditFlag.NULL_REC, EEditFlag.NOT_EDITED
-                    program.EditFlag = EEditFlag.EDIT_MODIFY
+                Case EEditFlag.Appended, EEditFlag.Registered
+                    program.EditFlag = EEditFlag.Modified
                     Plugin.IcarusPh10Plugin.Utility.CAddressSetting.UpdateSmbData(program.SendConfiguration.AddressInfo)
-                Case EEditFlag.EDIT_DELETE
+                Case EEditFlag.Deleted
                     Dim newProgram As DataObjectV65.Device.Address.CProgramKey = New DataObjectV65.Device.Address.CProgramKey()
                     newProgram.KeyNo = program.KeyNo
-                    newProgram.EditFlag = EEditFlag.DELETE
+                    newProgram.EditFlag = EEditFlag.NotRegistered
                     program = newProgram
                 Case Else
             End Select
@@ -158,12 +158,12 @@ Partial Public Class CLocalFileConctol
         For i As Integer = 0 To _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Count - 1
             Dim page As DataObjectV65.Device.Address.Parameter.CProgramPageName = _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(i)
             Select Case page.EditFlag
-                Case EEditFlag.NULL_REC, EEditFlag.NOT_EDITED
-                    page.EditFlag = EEditFlag.EDIT_MODIFY
-                Case EEditFlag.EDIT_DELETE
+                Case EEditFlag.Appended, EEditFlag.Registered
+                    page.EditFlag = EEditFlag.Modified
+                Case EEditFlag.Deleted
                     Dim newPage As DataObjectV65.Device.Address.Parameter.CProgramPageName = New DataObjectV65.Device.Address.Parameter.CProgramPageName()
                     newPage.Index = page.Index
-                    newPage.EditFlag = EEditFlag.DELETE
+                    newPage.EditFlag = EEditFlag.NotRegistered
                     page = newPage
                 Case Else
             End Select
@@ -174,43 +174,43 @@ Partial Public Class CLocalFileConctol
             For i As Integer = 0 To .SubjectSettingList.Count - 1
                 ' These lists are changed in place through the index, so no write-back is needed.
                 Select Case .SubjectSettingList(i).EditFlag
-                    Case EEditFlag.NULL_REC, EEditFlag.NOT_EDITED
-                        .SubjectSettingList(i).EditFlag = EEditFlag.EDIT_MODIFY
-                    Case EEditFlag.EDIT_DELETE
+                    Case EEditFlag.Appended, EEditFlag.Registered
+                        .SubjectSettingList(i).EditFlag = EEditFlag.Modified
+                    Case EEditFlag.Deleted
                         'OLD_DATA v65
                         .SubjectSettingList(i).Entry = Boolean.FalseString
                         .SubjectSettingList(i).ClearData()
-                        .SubjectSettingList(i).EditFlag = EEditFlag.DELETE
+                        .SubjectSettingList(i).EditFlag = EEditFlag.NotRegistered
                     Case Else
                 End Select
             Next
             For i As Integer = 0 To .ContentSettingList.Count - 1
                 Select Case .ContentSettingList(i).EditFlag
-                    Case EEditFlag.NULL_REC, EEditFlag.NOT_EDITED
-                        .ContentSettingList(i).EditFlag = EEditFlag.EDIT_MODIFY
-                    Case EEditFlag.EDIT_DELETE
+                    Case EEditFlag.Appended, EEditFlag.Registered
+                        .ContentSettingList(i).EditFlag = EEditFlag.Modified
+                    Case EEditFlag.Deleted
                         .ContentSettingList(i).ClearData()
-                        .ContentSettingList(i).EditFlag = EEditFlag.DELETE
+                        .ContentSettingList(i).EditFlag = EEditFlag.NotRegistered
                     Case Else
                 End Select
             Next
             For i As Integer = 0 To .PrefixSettingList.Count - 1
                 Select Case .PrefixSettingList(i).EditFlag
-                    Case EEditFlag.NULL_REC, EEditFlag.NOT_EDITED
-                        .PrefixSettingList(i).EditFlag = EEditFlag.EDIT_MODIFY
-                    Case EEditFlag.EDIT_DELETE
+                    Case EEditFlag.Appended, EEditFlag.Registered
+                        .PrefixSettingList(i).EditFlag = EEditFlag.Modified
+                    Case EEditFlag.Deleted
                         .PrefixSettingList(i).ClearData()
-                        .PrefixSettingList(i).EditFlag = EEditFlag.DELETE
+                        .PrefixSettingList(i).EditFlag = EEditFlag.NotRegistered
                     Case Else
                 End Select
             Next
             For i As Integer = 0 To .SuffixSettingList.Count - 1
                 Select Case .SuffixSettingList(i).EditFlag
-                    Case EEditFlag.NULL_REC, EEditFlag.NOT_EDITED
-                        .SuffixSettingList(i).EditFlag = EEditFlag.EDIT_MODIFY
-                    Case EEditFlag.EDIT_DELETE
+                    Case EEditFlag.Appended, EEditFlag.Registered
+                        .SuffixSettingList(i).EditFlag = EEditFlag.Modified
+                    Case EEditFlag.Deleted
                         .SuffixSettingList(i).ClearData()
-                        .SuffixSettingList(i).EditFlag = EEditFlag.DELETE
+                        .SuffixSettingList(i).EditFlag = EEditFlag.NotRegistered
                     Case Else
                 End Select
             Next
@@ -225,7 +225,7 @@ Partial Public Class CLocalFileConctol
 
         '記録ファイルを書き込み用に変更する(ストアジョブを許可と不許可は判断基準によって 許可⇒不許可)
         '判断基準: AuthSetting.AuthAndPrintSetting.IsAuthAndPrintEnableが"1"なら 許可⇒不許可, "0"なら存在しない場合許可追加
-        _Device.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.EDIT_MODIFY
+        _Device.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Modified
         ' Goes by the Boolean value: True gives "On", anything else gives "Off".
         If _Device.DeviceData.Authentication.AuthSetting.AuthAndPrintSetting.IsAuthAndPrintEnable = True Then
             _Device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.PrinterJobStoreMode = "On"
@@ -234,8 +234,8 @@ Partial Public Class CLocalFileConctol
         End If
 
         ' Server and search settings are marked for writing whatever the auth mode.
-        _Device.DeviceData.Authentication.AuthSetting.ServerEditFlag = EEditFlag.EDIT_MODIFY
-        _Device.DeviceData.Authentication.AuthSetting.AuthDataSearch.EditFlag = EEditFlag.EDIT_MODIFY
+        _Device.DeviceData.Authentication.AuthSetting.ServerEditFlag = EEditFlag.Modified
+        _Device.DeviceData.Authentication.AuthSetting.AuthDataSearch.EditFlag = EEditFlag.Modified
 
         '-----------------------------------------------------------
         'UserCollection 情報更新
@@ -248,12 +248,12 @@ Partial Public Class CLocalFileConctol
         'OLD_DATA v65
         Dim user As DataObjectV65.Device.UserAuth.CUserInfo
         ' Runs backward because RemoveAt shifts later users down, and a forward loop would skip
-        ' the user after each removal. Users flagged EDIT_DELETE are removed whatever their
+        ' the user after each removal. Users flagged Deleted are removed whatever their
         ' BoxOperation.
         For userIndex As Integer = _Device.DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
             user = _Device.DeviceData.Authentication.UserCollection.Item(userIndex)
             Select Case user.EditFlag
-                Case EEditFlag.EDIT_DELETE
+                Case EEditFlag.Deleted
                     If CStr(user.AuthUserSetting.BoxOperation) = "Delete" Then
                         ' Hashtable.Add throws ArgumentException on a key already present, so two
                         ' deleted users with the same AuthNo and the same box operation stop the
@@ -332,10 +332,10 @@ Partial Public Class CLocalFileConctol
             For i As Integer = 0 To _Device.DeviceData.Authentication.UserCollection.Count - 1
                 user = _Device.DeviceData.Authentication.UserCollection.Item(i)
                 Select Case user.EditFlag
-                    ' Only NOT_EDITED users get a private box. This loop must run before the next
-                    ' one, which turns NOT_EDITED into EDIT_MODIFY. Naming by number uses the
+                    ' Only Registered users get a private box. This loop must run before the next
+                    ' one, which turns Registered into Modified. Naming by number uses the
                     ' renumbered AuthNo.
-                    Case EEditFlag.NOT_EDITED
+                    Case EEditFlag.Registered
                         '----- Box create
                         Dim box As DataObjectV65.Device.Box.CBoxInfo = New DataObjectV65.Device.Box.CBoxInfo()
                         If _BoxNameToUserName Then
@@ -359,10 +359,10 @@ Partial Public Class CLocalFileConctol
 
             Select Case user.EditFlag
                     ' @260 22 -> 35,32
-                Case EEditFlag.NULL_REC, EEditFlag.NOT_EDITED, EEditFlag.EDIT_MODIFY
-                    ' NULL_REC, NOT_EDITED and EDIT_MODIFY users are all written as EDIT_MODIFY.
+                Case EEditFlag.Appended, EEditFlag.Registered, EEditFlag.Modified
+                    ' Appended, Registered and Modified users are all written as Modified.
                     ' Other flags pass unchanged.
-                    user.EditFlag = EEditFlag.EDIT_MODIFY
+                    user.EditFlag = EEditFlag.Modified
                     '生体ファイルが有る場合は、生体を登録する
                     If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.IsBiometric() Then
                         If Not (user.UserAuthData.AuthData Is Nothing) AndAlso user.UserAuthData.AuthData.Length > 0 Then
@@ -408,7 +408,7 @@ Partial Public Class CLocalFileConctol
         For trackIndex As Integer = _Device.DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
             track = _Device.DeviceData.Authentication.TrackCollection(trackIndex)
             Select Case track.EditFlag
-                Case EEditFlag.EDIT_DELETE
+                Case EEditFlag.Deleted
                     If Not track.TrackSetting.TrackName Is Nothing AndAlso track.TrackSetting.TrackName.Length > 0 Then
                         deleteTrackNames.Add(track.TrackSetting.TrackName)
                     End If
@@ -434,8 +434,8 @@ Partial Public Class CLocalFileConctol
         For trackIndex As Integer = _Device.DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
             track = _Device.DeviceData.Authentication.TrackCollection(trackIndex)
             Select Case track.EditFlag
-                Case EEditFlag.EDIT_MODIFY, EEditFlag.NULL_REC, EEditFlag.NOT_EDITED
-                    track.EditFlag = EEditFlag.EDIT_MODIFY
+                Case EEditFlag.Modified, EEditFlag.Appended, EEditFlag.Registered
+                    track.EditFlag = EEditFlag.Modified
                 Case Else
             End Select
             _Device.DeviceData.Authentication.TrackCollection(trackIndex) = track
@@ -454,18 +454,18 @@ Partial Public Class CLocalFileConctol
             Dim serverInfo As DataObjectV65.Device.UserAuth.Parameter.CAuthenticationServerInfo = _Device.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(Primary)
             Select Case serverInfo.EditFlag
 
-                Case EEditFlag.NULL_REC, EEditFlag.NOT_EDITED, EEditFlag.EDIT_MODIFY
-                    serverInfo.EditFlag = EEditFlag.EDIT_MODIFY
+                Case EEditFlag.Appended, EEditFlag.Registered, EEditFlag.Modified
+                    serverInfo.EditFlag = EEditFlag.Modified
                     ' Every kept server is marked as having entry info, whether or not it was
                     ' edited.
                     serverInfo.IsEntryInfo = True
-                Case EEditFlag.EDIT_DELETE
+                Case EEditFlag.Deleted
                     ' Deleted servers stay in the list as blank records keeping only Index, so the
                     ' list length and positions are unchanged.
                     Dim server As DataObjectV65.Device.UserAuth.Parameter.CAuthenticationServerInfo = New DataObjectV65.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                     server.Index = serverInfo.Index
                     server.IsEntryInfo = False
-                    server.EditFlag = EEditFlag.DELETE
+                    server.EditFlag = EEditFlag.NotRegistered
 
                     serverInfo = server
                 Case Else

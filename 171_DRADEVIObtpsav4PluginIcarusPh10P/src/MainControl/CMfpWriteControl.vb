@@ -98,24 +98,24 @@ Partial Public Class CMfpWriteControl
     End Sub
 
     Private Sub preConvertData(ByVal targetData As DataObjectV65.Device.CDeviceData)
-        ' An empty collection skips the loop. Only Add and NoChange entries are updated, and
+        ' An empty collection skips the loop. Only Appended and Modified entries are updated, and
         ' entries with any other flag are left as they are.
         For index As Integer = 0 To targetData.Address.AbbrCollection.Count - 1
             Select Case targetData.Address.AbbrCollection(index).EditFlag
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NoChange
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                     CAddressSetting.UpdateSmbData(targetData.Address.AbbrCollection(index).SendConfiguration.AddressInfo)
             End Select
         Next
 
         For index As Integer = 0 To targetData.Address.ProgramKeyCollection.Count - 1
             Select Case targetData.Address.ProgramKeyCollection(index).EditFlag
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NoChange
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                     CAddressSetting.UpdateSmbData(targetData.Address.ProgramKeyCollection(index).SendConfiguration.AddressInfo)
             End Select
         Next
 
-        ' Authentication data is updated only when its flag is NoChange.
-        If (targetData.Authentication.AuthSetting.EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NoChange) Then
+        ' Authentication data is updated only when its flag is Modified.
+        If (targetData.Authentication.AuthSetting.EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified) Then
             CAuthSetting.UpdateSmbData(targetData.Authentication.AuthSetting)
         End If
 

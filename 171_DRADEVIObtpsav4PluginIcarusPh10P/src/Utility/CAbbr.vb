@@ -110,20 +110,20 @@ Namespace Utility
 
         ''' <summary>インポートしたデータをチェック</summary>
         ''' <param name="objAbbrCollection">チェック対象</param>
-        ''' <remarks>エラーがあった場合EditFlagにErrorをセットする</remarks>
+        ''' <remarks>エラーがあった場合EditFlagにOnErrorをセットする</remarks>
         Public Shared Sub ImportDataValidator(ByVal objAbbrCollection As CAbbrCollection, _
                                               ByVal sUseBoxID As String, _
                                               ByVal devDate As String, _
                                               ByVal IsPrefixSuffix As Boolean)
             Dim strErrorResource As String = ""
 
-            ' Only IsEntry items are validated. Failures get EditFlag Error, while passing items
+            ' Only IsEntry items are validated. Failures get EditFlag OnError, while passing items
             ' keep their flag. Validator clears strErrorResource on each call, so sharing one
             ' variable does not carry an error over.
             For Each objAbbr As DataObjectV65.Device.Address.CAbbr In objAbbrCollection
                 With objAbbr
                     If .IsEntry AndAlso Not Validator(objAbbr, strErrorResource, sUseBoxID, devDate, IsPrefixSuffix) Then
-                        .EditFlag = CEnumDefine.EEditFlag.Error
+                        .EditFlag = CEnumDefine.EEditFlag.OnError
                     End If
                 End With
             Next
@@ -205,8 +205,8 @@ Namespace Utility
                                     ByRef intEmptyCount As Integer, _
                                     ByRef intErrorCount As Integer)
 
-            ' The ByRef outputs start at zero. Only None, Add and Edit count as entries, so
-            ' Delete, Error and every other flag fall into the empty count.
+            ' The ByRef outputs start at zero. Only Modified, Appended and Registered count as entries, so
+            ' Deleted, OnError and every other flag fall into the empty count.
             intEntryCount = 0
             intEmptyCount = 0
             intErrorCount = 0
@@ -215,9 +215,9 @@ Namespace Utility
             For Each objSpeedDial As DataObjectV65.Device.Address.CAbbr In objAbbrCollection
                 With objSpeedDial
                     Select Case .EditFlag
-                        Case CEnumDefine.EEditFlag.None, _
-                             CEnumDefine.EEditFlag.Add, _
-                             CEnumDefine.EEditFlag.Edit
+                        Case CEnumDefine.EEditFlag.Modified, _
+                             CEnumDefine.EEditFlag.Appended, _
+                             CEnumDefine.EEditFlag.Registered
 
                             intEntryCount = intEntryCount + 1
 
@@ -225,7 +225,7 @@ Namespace Utility
                 End With
             Next
 
-            ' For example, 100 slots with 30 None, 5 Add and 2 Error give 35 entries and 65 empty.
+            ' For example, 100 slots with 30 Modified, 5 Appended and 2 OnError give 35 entries and 65 empty.
             intEmptyCount = objAbbrCollection.Count - intEntryCount
 
         End Sub
@@ -558,9 +558,9 @@ Namespace Utility
             Dim oldMode As CEnumDefine.SendGroupType = GetSendGroupType(objOriginalAbbr.SendConfiguration.AddressInfo.SendMode)
             Dim newMode As CEnumDefine.SendGroupType = GetSendGroupType(objEditAbbr.SendConfiguration.AddressInfo.SendMode)
 
-            ' A NonEditable entry returns OK at once, with no prompt, no unlinking and no list
+            ' A NotRegistered entry returns OK at once, with no prompt, no unlinking and no list
             ' refresh.
-            If objEditAbbr.EditFlag = CEnumDefine.EEditFlag.NonEditable Then
+            If objEditAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
                 Return Windows.Forms.DialogResult.OK
             Else
                 '送信モードが変わらなければ以降処理を終える
@@ -600,10 +600,10 @@ Namespace Utility
 
                                 If (deleteItem <> -1) Then
                                     .AbbrNoList.RemoveAt(deleteItem)
-                                    'EditFlagがEditの場合はNoneに変更
-                                    If (.EditFlag = CEnumDefine.EEditFlag.Edit) Then
-                                        ' After a removal, an Edit flag drops back to None.
-                                        .EditFlag = CEnumDefine.EEditFlag.None
+                                    'EditFlagがRegisteredの場合はModifiedに変更
+                                    If (.EditFlag = CEnumDefine.EEditFlag.Registered) Then
+                                        ' After a removal, a Registered flag drops back to Modified.
+                                        .EditFlag = CEnumDefine.EEditFlag.Modified
                                     End If
                                     listCount = listCount - 1
                                 End If
@@ -725,7 +725,7 @@ Namespace Utility
             '戻り値:追加数初期化
             intCount = 0
             Dim strErrorResource As String = ""
-            ' Each source entry goes into the next NonEditable slot at or after the start row. The
+            ' Each source entry goes into the next NotRegistered slot at or after the start row. The
             ' search resumes after the slot just filled and never goes back. For example, with
             ' start row 10 and free slots 10 and 12, the first entry lands in 10, the second in
             ' 12, and 2 is returned. Source entries left over once the slots run out are not
@@ -733,9 +733,9 @@ Namespace Utility
             For fromIndex As Integer = 0 To objFromData.Count - 1
                 For toIndex As Integer = intTaegetStartRow To objToData.Count - 1
                     '追加
-                    If objToData.Item(toIndex).EditFlag = CEnumDefine.EEditFlag.NonEditable Then
+                    If objToData.Item(toIndex).EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
                         '追加
-                        objFromData.Item(fromIndex).EditFlag = CEnumDefine.EEditFlag.Add
+                        objFromData.Item(fromIndex).EditFlag = CEnumDefine.EEditFlag.Appended
                         ' The entry takes the slot's AbbrNo before it replaces the slot, so the
                         ' number stays with the position in the table.
                         objFromData.Item(fromIndex).AbbrNo = objToData.Item(toIndex).AbbrNo
@@ -791,7 +791,7 @@ Namespace Utility
                             ' The box ID "True" is not empty, so the box check runs. The
                             ' certificate expiry is judged against the local clock, and
                             ' Now.ToString and CDate use the same culture.
-                            objToData.Item(toIndex).EditFlag = CEnumDefine.EEditFlag.Error
+                            objToData.Item(toIndex).EditFlag = CEnumDefine.EEditFlag.OnError
 
                         End If
 
@@ -813,16 +813,16 @@ Namespace Utility
         ''' <remarks></remarks>
         Public Shared Function EmptyDataCount(ByVal objAbbrCollection As CAbbrCollection) As Integer
 
-            ' Unlike DataCount, Delete counts as occupied here. With 100 slots holding 40 None, 3
-            ' Delete and 2 Error, this returns 55, while DataCount gives 60.
+            ' Unlike DataCount, Deleted counts as occupied here. With 100 slots holding 40 Modified, 3
+            ' Deleted and 2 OnError, this returns 55, while DataCount gives 60.
             Dim intEntryCount As Integer
             For Each objSpeedDial As DataObjectV65.Device.Address.CAbbr In objAbbrCollection
                 With objSpeedDial
                     Select Case .EditFlag
-                        Case CEnumDefine.EEditFlag.None, _
-                             CEnumDefine.EEditFlag.Add, _
-                             CEnumDefine.EEditFlag.Delete, _
-                             CEnumDefine.EEditFlag.Edit
+                        Case CEnumDefine.EEditFlag.Modified, _
+                             CEnumDefine.EEditFlag.Appended, _
+                             CEnumDefine.EEditFlag.Deleted, _
+                             CEnumDefine.EEditFlag.Registered
 
                             '登録あり
                             intEntryCount = intEntryCount + 1

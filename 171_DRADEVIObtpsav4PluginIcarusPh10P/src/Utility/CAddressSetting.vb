@@ -35,20 +35,20 @@ Namespace Utility
                         ' many items as this one, in the same order. The flag depends on whether
                         ' the device's own slot held an entry.
                         If objAbbrOriginalCollection.Item(index).IsEntry Then
-                            .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Edited
+                            .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Else
-                            .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Added
+                            .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         End If
                     ElseIf .IsEntry Then
                         ' ENTRY
                         .SetDefault(False)
-                        ' A flag of None becomes Added; any other flag, including Added, becomes
-                        ' Edited.
+                        ' A flag of Appended becomes NotRegistered; any other flag, including NotRegistered, becomes
+                        ' Deleted.
                         Select Case .EditFlag
-                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.None
-                                .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Added
+                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
+                                .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             Case Else
-                                .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Edited
+                                .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
                         End Select
                     End If
                 End With
@@ -72,18 +72,18 @@ Namespace Utility
                         ' ERROR -> DEFAULT
                         .SetDefault(False)
                         If objGroupAbbrOriginalCollection.Item(index).IsEntry Then
-                            .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Edited
+                            .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Else
-                            .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Added
+                            .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         End If
                     ElseIf .IsEntry Then
                         ' ENTRY
                         .SetDefault(False)
                         Select Case .EditFlag
-                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.None
-                                .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Added
+                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
+                                .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             Case Else
-                                .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Edited
+                                .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
                         End Select
                     End If
                 End With
@@ -105,18 +105,18 @@ Namespace Utility
                         ' ERROR -> DEFAULT
                         .SetDefault(False)
                         If objProgramKeyOriginalCollection.Item(index).IsEntry Then
-                            .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Edited
+                            .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Else
-                            .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Added
+                            .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         End If
                     ElseIf .IsEntry Then
                         ' ENTRY
                         .SetDefault(False)
                         Select Case .EditFlag
-                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.None
-                                .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Added
+                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
+                                .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             Case Else
-                                .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Edited
+                                .EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
                         End Select
                     End If
                 End With

@@ -126,9 +126,9 @@ Namespace Utility
             ElseIf IsDuplicate(objAuthenticationServerInfo, intListIndex, objAuthenticationServerInfoList) Then
 
                 ' The duplicate error is tied to the ServerName item so it is reported against the
-                ' name field. When called from AllValidator, this ValueC flag is then replaced by
-                ' ValueW.
-                objAuthenticationServerInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.ValueC
+                ' name field. When called from AllValidator, this OnErrorDuplicate flag is then replaced by
+                ' OnError.
+                objAuthenticationServerInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
                 strErrorResource = _
                             "ValidateError_ServerNameDuplicated"
@@ -146,7 +146,7 @@ Namespace Utility
         Public Shared Sub AllValidator(ByVal objAuthenticationServerInfoList As CAuthenticationServerInfoList)
             Dim intRow As Integer
             Dim strErrorResource As String = ""
-            ' Only rows with IsEntry set are validated. Any row that fails is marked ValueW, and
+            ' Only rows with IsEntry set are validated. Any row that fails is marked OnError, and
             ' rows that pass keep their current flag.
             For intRow = 0 To objAuthenticationServerInfoList.Count - 1 Step 1
                 If objAuthenticationServerInfoList(intRow).IsEntry AndAlso _
@@ -155,7 +155,7 @@ Namespace Utility
                                 objAuthenticationServerInfoList, _
                                 strErrorResource) = False Then
 
-                    objAuthenticationServerInfoList(intRow).EditFlag() = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.ValueW
+                    objAuthenticationServerInfoList(intRow).EditFlag() = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnError
                 End If
             Next
         End Sub

@@ -190,9 +190,9 @@ Namespace Utility
 			End If
 			'Edited 2014/03/10 START
 			If SecurityValidator(objAuthSetting, objSecurity, strSecurityErrorResourceList, objSecurityErrorItemList) = False Then
-				' On a security failure the setting is marked Reserve. strErrorResource stays
+				' On a security failure the setting is marked OnError. strErrorResource stays
 				' empty and the reasons are returned only through the two security lists.
-				objAuthSetting.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Reserve
+				objAuthSetting.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnError
 				Return False
 			End If
 			'Edited 2014/03/10 END

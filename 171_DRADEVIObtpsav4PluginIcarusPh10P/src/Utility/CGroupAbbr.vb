@@ -67,9 +67,9 @@ Namespace Utility
             Dim objGroupAbbr As DataObjectV65.Device.Address.CGroupAbbr
             For Each objGroupAbbr In objGroupAbbrCollection
                 Select Case objGroupAbbr.EditFlag
-                    ' Only these three flags count as a registered group. None, Deleted, Invalid
-                    ' and Failed records are counted as empty.
-                    Case CEnumDefineCommon.EEditFlag.Modified, CEnumDefineCommon.EEditFlag.Added, CEnumDefineCommon.EEditFlag.NoChange
+                    ' Only these three flags count as a registered group. NotRegistered, Deleted, OnError
+                    ' and OnErrorDuplicate records are counted as empty.
+                    Case CEnumDefineCommon.EEditFlag.Modified, CEnumDefineCommon.EEditFlag.Appended, CEnumDefineCommon.EEditFlag.Registered
                         ''collect records has registered for each group
                         intEntryCount += 1
 
@@ -150,7 +150,7 @@ Namespace Utility
                             If .AbbrNoList.Count > 0 Then
                                 .EditFlag = CEnumDefineCommon.EEditFlag.Modified
                             Else
-                                ' The flag is saved before SetDefault so the Added-or-existing
+                                ' The flag is saved before SetDefault so the Appended-or-existing
                                 ' choice uses the state before the reset. The flag set afterwards
                                 ' is the one that remains.
                                 bakEditFlag = .EditFlag
@@ -158,10 +158,10 @@ Namespace Utility
 
                                 Select Case bakEditFlag
                                     ' A group added in this session that has lost all its numbers
-                                    ' goes back to None and is not sent as a delete. An existing
+                                    ' goes back to NotRegistered and is not sent as a delete. An existing
                                     ' one becomes Deleted.
-                                    Case CEnumDefineCommon.EEditFlag.Added ''when it is edit for new, set as "None"
-                                        .EditFlag = CEnumDefineCommon.EEditFlag.None
+                                    Case CEnumDefineCommon.EEditFlag.Appended ''when it is edit for new, set as "None"
+                                        .EditFlag = CEnumDefineCommon.EEditFlag.NotRegistered
                                     Case Else ''when it is edit for existing record, set as "Deleted"
                                         .EditFlag = CEnumDefineCommon.EEditFlag.Deleted
 
@@ -275,8 +275,8 @@ Namespace Utility
                                                    ByVal objParameterInfo As Plugin.IcarusPh10Plugin.GUI.CParameterInfo) As System.Windows.Forms.DialogResult
 
             '' check whether current status is empty
-            If objEditGroupAbbr.EditFlag = CEnumDefineCommon.EEditFlag.None Then
-                ' A None record is an empty slot, so there is no send group change to confirm.
+            If objEditGroupAbbr.EditFlag = CEnumDefineCommon.EEditFlag.NotRegistered Then
+                ' A NotRegistered record is an empty slot, so there is no send group change to confirm.
                 Return DialogResult.OK
             End If
 
@@ -331,14 +331,14 @@ Namespace Utility
         Public Shared Sub DeleteGroupAbbr(ByVal objGroupAbbr As DataObjectV65.Device.Address.CGroupAbbr, ByVal objProgramKeyCollection As DataObjectV65.Device.Address.CProgramKeyCollection)
             With objGroupAbbr
                 Select Case .EditFlag
-                    ' A None or Deleted record keeps its flag. SetDefault and the program key
+                    ' A NotRegistered or Deleted record keeps its flag. SetDefault and the program key
                     ' unlink below still run for it.
-                    Case CEnumDefineCommon.EEditFlag.Modified, CEnumDefineCommon.EEditFlag.NoChange ''existing record, set as "Deleted"
+                    Case CEnumDefineCommon.EEditFlag.Modified, CEnumDefineCommon.EEditFlag.Registered ''existing record, set as "Deleted"
                         .EditFlag = CEnumDefineCommon.EEditFlag.Deleted
-                    Case CEnumDefineCommon.EEditFlag.Added ''new record, set as "None"
-                        .EditFlag = CEnumDefineCommon.EEditFlag.None
-                    Case CEnumDefineCommon.EEditFlag.Invalid, CEnumDefineCommon.EEditFlag.Failed
-                        .EditFlag = CEnumDefineCommon.EEditFlag.None
+                    Case CEnumDefineCommon.EEditFlag.Appended ''new record, set as "None"
+                        .EditFlag = CEnumDefineCommon.EEditFlag.NotRegistered
+                    Case CEnumDefineCommon.EEditFlag.OnError, CEnumDefineCommon.EEditFlag.OnErrorDuplicate
+                        .EditFlag = CEnumDefineCommon.EEditFlag.NotRegistered
                 End Select
 
                 ' SetDefault runs after the flag is chosen, and the group number is read after

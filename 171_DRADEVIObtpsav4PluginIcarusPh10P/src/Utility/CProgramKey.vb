@@ -162,11 +162,11 @@ Namespace Utility
                 With objProgramKey
                     ' Only keys holding an entry are validated; empty slots are left as they are.
                     If .IsEntry() Then
-                        ' A failing key is flagged Import, which DataCount does not count as an
+                        ' A failing key is flagged OnError, which DataCount does not count as an
                         ' entry; a passing key keeps its flag. strError is reused across the loop,
                         ' but Validator clears it on every call.
                         If Validator(objProgramKey, strError, sUseBoxID, False, devDate, IsPrefixSuffix) = False Then
-                            .EditFlag = Common.CEnumDefine.EEditFlag.Import
+                            .EditFlag = Common.CEnumDefine.EEditFlag.OnError
                         End If
                     End If
                 End With
@@ -190,9 +190,9 @@ Namespace Utility
 
             For Each objProgramKey As DataObjectV65.Device.Address.CProgramKey In objProgramKeyCollection
                 Select Case objProgramKey.EditFlag
-                    ' Only Existence, NewCreate and Change count as entries. Empty, Deleted,
-                    ' Import, ImportError and any other flag fall into the empty count.
-                    Case Common.CEnumDefine.EEditFlag.Existence, Common.CEnumDefine.EEditFlag.NewCreate, Common.CEnumDefine.EEditFlag.Change
+                    ' Only Registered, Appended and Modified count as entries. NotRegistered, Deleted,
+                    ' OnError, OnErrorDuplicate and any other flag fall into the empty count.
+                    Case Common.CEnumDefine.EEditFlag.Registered, Common.CEnumDefine.EEditFlag.Appended, Common.CEnumDefine.EEditFlag.Modified
                         intEntryCount = intEntryCount + 1
                 End Select
             Next
@@ -289,11 +289,11 @@ Namespace Utility
                                 ' it.
                                 Dim editFlag As Common.CEnumDefine.EEditFlag = .EditFlag
                                 .SetDefault(False) 'Call for update Editflag
-                                ' A NewCreate key returns to Empty. Every other earlier flag,
-                                ' including Import and ImportError, becomes Deleted.
+                                ' A Appended key returns to NotRegistered. Every other earlier flag,
+                                ' including OnError and OnErrorDuplicate, becomes Deleted.
                                 Select Case editFlag
-                                    Case Common.CEnumDefine.EEditFlag.NewCreate
-                                        .EditFlag = Common.CEnumDefine.EEditFlag.Empty
+                                    Case Common.CEnumDefine.EEditFlag.Appended
+                                        .EditFlag = Common.CEnumDefine.EEditFlag.NotRegistered
                                     Case Else
                                         .EditFlag = Common.CEnumDefine.EEditFlag.Deleted
                                 End Select
@@ -371,8 +371,8 @@ Namespace Utility
                                 Dim editFlag As Common.CEnumDefine.EEditFlag = .EditFlag
                                 .SetDefault(False) 'Call for update Editflag
                                 Select Case editFlag
-                                    Case Common.CEnumDefine.EEditFlag.NewCreate
-                                        .EditFlag = Common.CEnumDefine.EEditFlag.Empty
+                                    Case Common.CEnumDefine.EEditFlag.Appended
+                                        .EditFlag = Common.CEnumDefine.EEditFlag.NotRegistered
                                     Case Else
                                         .EditFlag = Common.CEnumDefine.EEditFlag.Deleted
                                 End Select
@@ -1553,15 +1553,15 @@ Namespace Utility
         ''' <remarks></remarks>
         Public Shared Sub DeleteProgramKey(ByVal objProgramKey As DataObjectV65.Device.Address.CProgramKey)
             With objProgramKey
-                ' Existence and Change become Deleted; NewCreate, Import and ImportError return to
-                ' Empty. Empty and Deleted stay as they are.
+                ' Registered and Modified become Deleted; Appended, OnError and OnErrorDuplicate return to
+                ' NotRegistered. NotRegistered and Deleted stay as they are.
                 Select Case .EditFlag
-                    Case Common.CEnumDefine.EEditFlag.Existence, Common.CEnumDefine.EEditFlag.Change
+                    Case Common.CEnumDefine.EEditFlag.Registered, Common.CEnumDefine.EEditFlag.Modified
                         .EditFlag = Common.CEnumDefine.EEditFlag.Deleted
-                    Case Common.CEnumDefine.EEditFlag.NewCreate
-                        .EditFlag = Common.CEnumDefine.EEditFlag.Empty
-                    Case Common.CEnumDefine.EEditFlag.Import, Common.CEnumDefine.EEditFlag.ImportError
-                        .EditFlag = Common.CEnumDefine.EEditFlag.Empty
+                    Case Common.CEnumDefine.EEditFlag.Appended
+                        .EditFlag = Common.CEnumDefine.EEditFlag.NotRegistered
+                    Case Common.CEnumDefine.EEditFlag.OnError, Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                        .EditFlag = Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
                 ' Name is cleared first because SettingDefault saves the current name and restores
                 ' it afterwards.

@@ -72,15 +72,15 @@ Namespace Utility
         ''' <remarks>Will add error information</remarks>
         Public Shared Sub ImportDataValidator(ByVal objPageNameList As DataObjectV65.Device.Address.Parameter.CProgramPageNameList)
             ' Only Validator's signature needs this message. It is dropped here, so an imported
-            ' row carries only the Error flag.
+            ' row carries only the OnError flag.
             Dim errMsg As String = ""
 
             ' A list of Nothing throws on Count; an empty list does nothing.
             For index As Integer = 0 To objPageNameList.Count - 1
                 ' Rows that are not entries are skipped. Rows that pass keep their current flag,
-                ' so an Error flag set earlier is never cleared here.
+                ' so an OnError flag set earlier is never cleared here.
                 If (objPageNameList(index).IsEntry AndAlso (Not Validator(objPageNameList(index), errMsg))) Then
-                    objPageNameList(index).EditFlag = CEnumDefine.EEditFlag.Error
+                    objPageNameList(index).EditFlag = CEnumDefine.EEditFlag.OnError
                 End If
             Next
         End Sub

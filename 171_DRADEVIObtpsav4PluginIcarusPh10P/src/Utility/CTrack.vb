@@ -109,7 +109,7 @@ Public Class CTrack
 
 		' パスワード
 		If Not Define.Validater.Execute(objAuthSetting, objTrackInfo.TrackSetting) Then
-			objTrackInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.ERROR
+			objTrackInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnError
 			strErrorResource = CValidateError.ToResource(Define.Validater.ErrorStatus, Define.Validater.ErrorFormatPatternValue)
 			Return False
 		End If
@@ -119,7 +119,7 @@ Public Class CTrack
 			' A security-policy failure is always attributed to the password item, even under name
 			' tracking.
 			Define.Validater.ErrorItem_TRACK_SETTING = Define.Constant.Fixed.TRACK_SETTING.TrackPassword
-			objTrackInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.ERROR
+			objTrackInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnError
 			strErrorResource = "Error_PasswordAgreement_Variable"
 			Return False
 		End If
@@ -127,9 +127,9 @@ Public Class CTrack
 		' 重複エラーの判定
 		' 重複している場合 True
 		If IsDuplicate(objTrackInfo, intListIndex, objTrackCollection, objAuthSetting.TrackMode.TrackType) Then
-			' A duplicate is flagged DUPLICATE, not ERROR. The field blamed depends on the
+			' A duplicate is flagged OnErrorDuplicate, not OnError. The field blamed depends on the
 			' tracking type.
-			objTrackInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.DUPLICATE
+			objTrackInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			If objAuthSetting.TrackMode.TrackType = "Password" Then
 				Define.Validater.ErrorItem_TRACK_SETTING = Define.Constant.Fixed.TRACK_SETTING.TrackPassword
 				strErrorResource = "ValidateError_PasswordDuplicated"
@@ -162,7 +162,7 @@ Public Class CTrack
 
 		For Each objTrackInfo As CTrackInfo In objTrackCollection
 			Select Case objTrackInfo.EditFlag
-				Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.ADD
+				Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
 
 					'IMPORTモードの場合は下限値を"0"に設定する。
 					If Not (objTrackInfo Is Nothing) Then
@@ -174,7 +174,7 @@ Public Class CTrack
 					Validator(objAuthSetting, objSecurity, objTrackInfo, index, objTrackCollection, strErrorResource)
 			End Select
 
-			' The index advances for every row, not only ADD rows, so IsDuplicate skips the
+			' The index advances for every row, not only Appended rows, so IsDuplicate skips the
 			' correct position.
 			index += 1
 		Next
@@ -207,29 +207,29 @@ Public Class CTrack
 				End If
 
 				'IF エディットフラグが[Delete]ではない
-				If .Item(Index).EditFlag <> DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.DELETE Then
+				If .Item(Index).EditFlag <> DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted Then
 					'Then 入力チェックを行う
 					If Validator(objAuthSetting, objSecurity, objTrackCollection(Index), Index, objTrackCollection, strErrorResource) Then
 
 						'元データに指定行が存在する場合
 						If (Index <= objOriginalTrackCollection.Count - 1) Then
-							'元データと同一の場合は編集しない(NORETOUCH)
+							'元データと同一の場合は編集しない(Registered)
 							If (.Item(Index).Equals(objOriginalTrackCollection.Item(Index))) Then
 								' Rows that pass validation are reclassified by position against
 								' the original list. This is only correct while row order matches
-								' the original collection. Rows that fail keep the ERROR or
-								' DUPLICATE flag set by Validator.
-								.Item(Index).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NORETOUCH
+								' the original collection. Rows that fail keep the OnError or
+								' OnErrorDuplicate flag set by Validator.
+								.Item(Index).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
 								'ELSE エディットモード＝編集
 							Else
-								.Item(Index).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.EDIT
+								.Item(Index).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
 							End If
 							'元データに存在しない場合
-							'Then 新規追加(ADD)とする
+							'Then 新規追加(Appended)とする
 						Else
 							' Rows beyond the length of the original list are treated as new
 							' additions.
-							.Item(Index).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.ADD
+							.Item(Index).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
 						End If
 					End If
 				End If
@@ -403,7 +403,7 @@ Public Class CTrack
 		Dim intResult As Integer = 0
 		For Index As Integer = 0 To objFromData.Count - 1
 			' The source items themselves are modified and then added to the target collection.
-			objFromData.Item(Index).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.ADD
+			objFromData.Item(Index).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
 
 			' When the flag is set, all function permissions are opened and custom patterns are
 			' turned off, but counters are left untouched. Otherwise the counters are zeroed and

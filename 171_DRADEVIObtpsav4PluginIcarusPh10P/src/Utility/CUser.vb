@@ -112,7 +112,7 @@ Namespace Utility
 
 
             If Not Validater.Execute(objUserInfo.AuthUserSetting) Then
-                objUserInfo.EditFlag = CEnumDefine.EEditFlag.ErrorItem
+                objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnError
                 strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
                 Return False
             End If
@@ -120,7 +120,7 @@ Namespace Utility
             If Not objAuthSetting.AuthMode.IsAuthTypeServer Then
                 If Not SecurityValidator(objUserInfo, objSecurity) Then
                     Validater.ErrorItem_AUTH_USER_SETTING = Fixed.AUTH_USER_SETTING.Password
-                    objUserInfo.EditFlag = CEnumDefine.EEditFlag.ErrorItem
+                    objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnError
                     strErrorResource = Fixed.ERR_RESOURCE.PasswordAgreementCheck
                     Return False
                 End If
@@ -137,7 +137,7 @@ Namespace Utility
                             End If
                         Next
                         If Not blnExists Then
-                            objUserInfo.EditFlag = CEnumDefine.EEditFlag.ErrorItem
+                            objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnError
                             strErrorResource = Fixed.ERR_RESOURCE.TrackNameNoEntry
                             Return False
                         End If
@@ -172,7 +172,7 @@ Namespace Utility
             If objUserInfo.AuthUserSetting.ServerName.Equals("") Then
                 intLocateIndex = Array.BinarySearch(strSortedNames, objUserInfo.AuthUserSetting.UserName)
                 If intLocateIndex > -1 Then
-                    objUserInfo.EditFlag = CEnumDefine.EEditFlag.ErrorItem
+                    objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnError
                     strErrorResource = Fixed.ERR_RESOURCE.UserNameDuplicated
                     Return False
                 End If
@@ -359,7 +359,7 @@ Namespace Utility
                                               ByVal blnDoTrackSetting As Boolean, _
                                               ByVal objDeviceInfo As CAuthDeviceSetting, _
                                               ByVal IsMonochrome As Boolean)
-            ' Only entries flagged Create are normalized and validated; all other entries keep
+            ' Only entries flagged Appended are normalized and validated; all other entries keep
             ' their flags. The outcome is left in each entry's EditFlag and in Validater. The
             ' return value and message are discarded.
             Dim objUserInfo As CUserInfo
@@ -368,7 +368,7 @@ Namespace Utility
 
             For Each objUserInfo In objUserCollection
                 With objUserInfo
-                    If .EditFlag = CEnumDefine.EEditFlag.Create Then
+                    If .EditFlag = CEnumDefine.EEditFlag.Appended Then
                         If Not objUserInfo Is Nothing Then
                             InitLimitValue(objUserInfo.AuthUserSetting, IsMonochrome)
                         End If
@@ -437,7 +437,7 @@ Namespace Utility
                                        ByVal objOriginalUserCollection As CUserInfoCollection, _
                                        ByVal objDeviceInfo As CAuthDeviceSetting, _
                                        ByVal IsMonochrome As Boolean)
-            ' Normalizes limits and validates every entry not flagged Delete. Each entry that
+            ' Normalizes limits and validates every entry not flagged Deleted. Each entry that
             ' passes gets a new EditFlag from a comparison with the original list at the same
             ' position.
             Dim strErrorResource As String = ""
@@ -447,23 +447,23 @@ Namespace Utility
                     If Not (.Item(index) Is Nothing) Then
                         InitLimitValue(.Item(index).AuthUserSetting, IsMonochrome)
                     End If
-                    ' AndAlso stops before Validator for Delete entries, so they are not validated
+                    ' AndAlso stops before Validator for Deleted entries, so they are not validated
                     ' and keep their flag. Entries that fail keep whatever flag Validator left.
-                    If (Not .Item(index).EditFlag = CEnumDefine.EEditFlag.Delete AndAlso _
+                    If (Not .Item(index).EditFlag = CEnumDefine.EEditFlag.Deleted AndAlso _
                         Validator(.Item(index), objSecurity, objAuthSetting, index, objUserCollection, objTrackCollection, blnDoTrackSetting, strErrorResource, objDeviceInfo)) Then
 
                         ' A position past the end of the original list is a new user. Example:
-                        ' with 10 original users, index 10 and above become Create.
+                        ' with 10 original users, index 10 and above become Appended.
                         If index > objOriginalUserCollection.Count - 1 Then
-                            .Item(index).EditFlag = CEnumDefine.EEditFlag.Create
+                            .Item(index).EditFlag = CEnumDefine.EEditFlag.Appended
                         Else
                             ' The comparison is by position, so an entry equal to an original at
-                            ' another index still becomes Modify. Equality is whatever
+                            ' another index still becomes Modified. Equality is whatever
                             ' CUserInfo.Equals decides.
                             If .Item(index).Equals(objOriginalUserCollection.Item(index)) Then
-                                .Item(index).EditFlag = CEnumDefine.EEditFlag.None
+                                .Item(index).EditFlag = CEnumDefine.EEditFlag.Registered
                             Else
-                                .Item(index).EditFlag = CEnumDefine.EEditFlag.Modify
+                                .Item(index).EditFlag = CEnumDefine.EEditFlag.Modified
                             End If
                         End If
                     End If
@@ -638,7 +638,7 @@ Namespace Utility
 
             For index = 0 To objFromData.Count - 1
                 ' 編集状態を編集済にする。
-                objFromData.Item(index).EditFlag = CEnumDefine.EEditFlag.Modify
+                objFromData.Item(index).EditFlag = CEnumDefine.EEditFlag.Modified
                 ' Makes sure the refer group list exists, holding groups 1 to 20, before the user
                 ' is added.
                 InitReferGroupList(objFromData.Item(index))

@@ -301,108 +301,108 @@ Namespace GUI.Main.FileIO
 
         ''' <summary>
         ''' Prepares the imported address data to be written as new data. In DeviceData, entries
-        ''' flagged Delete are reset to Unchanged and their contents are kept. In DeviceDataB02,
-        ''' each entry is replaced by a blank object flagged New_Created, and the list count is
+        ''' flagged Deleted are reset to Registered and their contents are kept. In DeviceDataB02,
+        ''' each entry is replaced by a blank object flagged NotRegistered, and the list count is
         ''' kept. For example, 3 Abbr entries in the file leave 3 empty CAbbr objects in
         ''' DeviceDataB02. DeviceDataB01 then copies DeviceDataB02.
         ''' </summary>
         Private Sub setAddressDataEditFlag(ByVal _Device As v4.DataObjectV65.CDevice)
 
-            '全てのEditFlagをDeleteまたはUnchangedにし、新規のデータとして追加する。
+            '全てのEditFlagをDeletedまたはRegisteredにし、新規のデータとして追加する。
 
             Dim index As Integer
 
             'Abbr
             For index = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1
-                If _Device.DeviceData.Address.AbbrCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.Address.AbbrCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Unchanged
+                If _Device.DeviceData.Address.AbbrCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.Address.AbbrCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
             'Group
             For index = 0 To _Device.DeviceData.Address.GroupAbbrCollection.Count - 1
-                If _Device.DeviceData.Address.GroupAbbrCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.Address.GroupAbbrCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Unchanged
+                If _Device.DeviceData.Address.GroupAbbrCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.Address.GroupAbbrCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
             'Program
             For index = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1
-                If _Device.DeviceData.Address.ProgramKeyCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.Address.ProgramKeyCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Unchanged
+                If _Device.DeviceData.Address.ProgramKeyCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.Address.ProgramKeyCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
             'ProgramPageName
             For index = 0 To _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Count - 1
-                If _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Unchanged
+                If _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
             'ScanSubject
             For index = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Unchanged
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
             'ScanContent
             For index = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Unchanged
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
             'ScanPrefix
             For index = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Unchanged
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
             'ScanSuffix
             For index = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Unchanged
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
 
             'Abbr
             For index = 0 To _Device.DeviceDataB02.Address.AbbrCollection.Count - 1
                 _Device.DeviceDataB02.Address.AbbrCollection(index) = New v4.DataObjectV65.Device.Address.CAbbr()
-                _Device.DeviceDataB02.Address.AbbrCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.New_Created
+                _Device.DeviceDataB02.Address.AbbrCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
             'Group
             For index = 0 To _Device.DeviceDataB02.Address.GroupAbbrCollection.Count - 1
                 _Device.DeviceDataB02.Address.GroupAbbrCollection(index) = New v4.DataObjectV65.Device.Address.CGroupAbbr()
-                _Device.DeviceDataB02.Address.GroupAbbrCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.New_Created
+                _Device.DeviceDataB02.Address.GroupAbbrCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
             'Program
             For index = 0 To _Device.DeviceDataB02.Address.ProgramKeyCollection.Count - 1
                 _Device.DeviceDataB02.Address.ProgramKeyCollection(index) = New v4.DataObjectV65.Device.Address.CProgramKey()
-                _Device.DeviceDataB02.Address.ProgramKeyCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.New_Created
+                _Device.DeviceDataB02.Address.ProgramKeyCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
             'ProgramPageName
             For index = 0 To _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList.Count - 1
                 _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList(index) = New v4.DataObjectV65.Device.Address.Parameter.CProgramPageName()
-                _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.New_Created
+                _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
             'ScanSubject
             For index = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(index) = New v4.DataObjectV65.Device.AdminSetting.Permanent.Parameter.CSubjectSetting()
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.New_Created
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
             'ScanContent
             For index = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(index) = New v4.DataObjectV65.Device.AdminSetting.Permanent.Parameter.CContentSetting()
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.New_Created
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
             'ScanPrefix
             For index = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(index) = New v4.DataObjectV65.Device.AdminSetting.Permanent.Parameter.CPrefixSetting()
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.New_Created
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
             'ScanSuffix
             For index = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(index) = New v4.DataObjectV65.Device.AdminSetting.Permanent.Parameter.CSuffixSetting()
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.New_Created
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
             ' Runs after the blanking, so it replaces the DeviceDataB01 copy made by the caller
-            ' with the blank New_Created lists.
+            ' with the blank NotRegistered lists.
             _Device.DeviceDataB01 = _Device.DeviceDataB02.Copy
         End Sub
 

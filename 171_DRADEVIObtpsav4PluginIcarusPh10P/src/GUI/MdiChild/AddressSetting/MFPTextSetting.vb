@@ -144,14 +144,14 @@ Public Class MfpTextSetting
 
         With objContentSetting
 
-            ' Delete and NoEntry always show their own icon. Every other flag falls back on
+            ' Deleted and NotRegistered always show their own icon. Every other flag falls back on
             ' IsEntry, so an unregistered text shows the no-entry icon.
             Select Case .EditFlag
 
-                Case Device.Common.CEnumDefine.EEditFlag.Delete
+                Case Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return IMAGE_INDEX_DELETE
 
-                Case Device.Common.CEnumDefine.EEditFlag.NoEntry
+                Case Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     Return IMAGE_INDEX_NO_ENTRY
 
                 Case Else
@@ -588,28 +588,28 @@ Public Class MfpTextSetting
 
         For intCount As Integer = 0 To Me.lstTitle.SelectedItems.Count - 1
 
-            ' Modify and Entry become Delete. NewEntry, NewDelete and Force become NoEntry. Any
+            ' Modified and Registered become Deleted. Appended, OnError and OnErrorDuplicate become NotRegistered. Any
             ' other flag is left as it is, but the default mark is cleared in every case.
             With Me.SelectedObject(intCount)
                 '編集フラグの変更
                 Select Case .EditFlag
 
-                    Case Device.Common.CEnumDefine.EEditFlag.Modify, _
-                         Device.Common.CEnumDefine.EEditFlag.Entry
+                    Case Device.Common.CEnumDefine.EEditFlag.Modified, _
+                         Device.Common.CEnumDefine.EEditFlag.Registered
                         '変更, 登録済み
 
-                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Delete
+                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                    Case Device.Common.CEnumDefine.EEditFlag.NewEntry
+                    Case Device.Common.CEnumDefine.EEditFlag.Appended
                         '新規登録
 
-                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.NoEntry
+                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                    Case Device.Common.CEnumDefine.EEditFlag.NewDelete, _
-                         Device.Common.CEnumDefine.EEditFlag.Force
+                    Case Device.Common.CEnumDefine.EEditFlag.OnError, _
+                         Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                         '新規登録済・削除, 強制削除
 
-                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.NoEntry
+                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                 End Select
 
@@ -732,17 +732,17 @@ Public Class MfpTextSetting
                 Dim editFlag As Device.Common.CEnumDefine.EEditFlag = Me.GetOriginalInfo(index).EditFlag
 
                 ' The body is compared with the pre-edit state in DeviceDataB02. If it matches,
-                ' the original flag comes back, so an Entry text edited from "A" to "B" becomes
-                ' Modify, and edited back to "A" it is Entry again. If it differs, Entry becomes
-                ' Modify and NoEntry becomes NewEntry. Any other flag keeps its current value.
+                ' the original flag comes back, so a Registered text edited from "A" to "B" becomes
+                ' Modified, and edited back to "A" it is Registered again. If it differs, Registered becomes
+                ' Modified and NotRegistered becomes Appended. Any other flag keeps its current value.
                 If .EditScan.ContentSettingList(index).Content.Equals(Me.GetOriginalInfo(index).Content) Then
                     selectedTitle.EditFlag = editFlag
                 Else
                     Select Case editFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.Entry
-                            selectedTitle.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modify
-                        Case Device.Common.CEnumDefine.EEditFlag.NoEntry
-                            selectedTitle.EditFlag = Device.Common.CEnumDefine.EEditFlag.NewEntry
+                        Case Device.Common.CEnumDefine.EEditFlag.Registered
+                            selectedTitle.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                            selectedTitle.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                     End Select
                 End If
 

@@ -307,14 +307,14 @@ Namespace GUI.MdiChild.AddressSetting
                                 If .EditGroupAbbr.Equals(GetOriginalInfo(intObjectIndex)) Then
                                     .EditGroupAbbr.EditFlag = objEditFlag
                                 Else
-                                    ' Add becomes NoUpdate and UpdateDelete becomes Update. Any
+                                    ' Registered becomes Modified and NotRegistered becomes Appended. Any
                                     ' other flag stays as carried on the edited copy, since there
                                     ' is no Case Else.
                                     Select Case objEditFlag
-                                        Case Is = CEnumDefine.EEditFlag.Add
-                                            .EditGroupAbbr.EditFlag = CEnumDefine.EEditFlag.NoUpdate
-                                        Case Is = CEnumDefine.EEditFlag.UpdateDelete
-                                            .EditGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Update
+                                        Case Is = CEnumDefine.EEditFlag.Registered
+                                            .EditGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Modified
+                                        Case Is = CEnumDefine.EEditFlag.NotRegistered
+                                            .EditGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Appended
                                     End Select
                                 End If
                                 GetObject(intObjectIndex) = .EditGroupAbbr
@@ -369,10 +369,10 @@ Namespace GUI.MdiChild.AddressSetting
                                 editGroupAbbr.EditFlag = objEditFlag
                             Else
                                 Select Case objEditFlag
-                                    Case Is = CEnumDefine.EEditFlag.Add
-                                        editGroupAbbr.EditFlag = CEnumDefine.EEditFlag.NoUpdate
-                                    Case Is = CEnumDefine.EEditFlag.UpdateDelete
-                                        editGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Update
+                                    Case Is = CEnumDefine.EEditFlag.Registered
+                                        editGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Modified
+                                    Case Is = CEnumDefine.EEditFlag.NotRegistered
+                                        editGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Appended
                                 End Select
                             End If
                             'Update data by edited data.
@@ -418,15 +418,15 @@ Namespace GUI.MdiChild.AddressSetting
                         SetEnabledCopyButton(IsExistRegistedData(objDataExist) And IsEmptyPastedData(objDataEmptyAll))             'コピー
                         SetEnabledPasteButton(False)            '貼り付け
                     Else
-                        ' An entry flagged Delete can be neither edited nor pasted over.
-                        If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Delete Then
+                        ' An entry flagged Deleted can be neither edited nor pasted over.
+                        If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Deleted Then
                             SetEnabledEditButton(False)           '編集
                         Else
                             SetEnabledEditButton(True)           '編集
                         End If
                         SetEnabledDeleteButton(False)           '削除
                         SetEnabledCopyButton(False)              'コピー
-                        If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Delete Then
+                        If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Deleted Then
                             SetEnabledPasteButton(False)
                         Else
                             ' Paste needs a non-empty buffer and enough unregistered rows from the
@@ -696,12 +696,12 @@ Namespace GUI.MdiChild.AddressSetting
                     With selectedObj
                         'Delete.
                         Select Case .EditFlag
-                            Case Is = CEnumDefine.EEditFlag.NoUpdate, CEnumDefine.EEditFlag.Add
-                                .EditFlag = CEnumDefine.EEditFlag.Delete
-                            Case Is = CEnumDefine.EEditFlag.Update
-                                .EditFlag = CEnumDefine.EEditFlag.UpdateDelete
-                            Case Is = CEnumDefine.EEditFlag.DeleteIfDataHasUsing, CEnumDefine.EEditFlag.UpdateIfDataHasUsing
-                                .EditFlag = CEnumDefine.EEditFlag.UpdateDelete
+                            Case Is = CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
+                                .EditFlag = CEnumDefine.EEditFlag.Deleted
+                            Case Is = CEnumDefine.EEditFlag.Appended
+                                .EditFlag = CEnumDefine.EEditFlag.NotRegistered
+                            Case Is = CEnumDefine.EEditFlag.OnError, CEnumDefine.EEditFlag.OnErrorDuplicate
+                                .EditFlag = CEnumDefine.EEditFlag.NotRegistered
                         End Select
 
                         ' The link cleanups below read .GroupAbbrNo after this call, so they
@@ -782,7 +782,7 @@ Namespace GUI.MdiChild.AddressSetting
                     .Item(intObjectIndex) = myGroupAbbrCopyCollection.Item(nIndex).Copy
                     With .Item(intObjectIndex)
                         'GUIでペーストされることにより更新されていることを明示するためにセット
-                        .EditFlag = CEnumDefine.EEditFlag.Update
+                        .EditFlag = CEnumDefine.EEditFlag.Appended
                         ' The target slot keeps its own number instead of the copied one. Without
                         ' this, the entry would no longer sit at index number-1, and row Tags
                         ' would point at the wrong entry.

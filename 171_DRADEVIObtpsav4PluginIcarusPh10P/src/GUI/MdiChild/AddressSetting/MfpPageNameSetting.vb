@@ -156,14 +156,14 @@ Namespace GUI.MdiChild.AddressSetting
             Dim blnEntry As Boolean = True
             Dim intImageIndex As Integer = IMAGE_INDEX_NO_ENTRY
             With objPageNameSetting
-                ' None shows the no-entry icon and DataDelete the delete icon. Every other flag
+                ' NotRegistered shows the no-entry icon and Deleted the delete icon. Every other flag
                 ' falls through to IsEntry: True gives the registered icon, False the no-entry
                 ' icon.
                 Select Case .EditFlag
-                    Case CEnumDefine.EEditFlag.None
+                    Case CEnumDefine.EEditFlag.NotRegistered
                         intImageIndex = IMAGE_INDEX_NO_ENTRY
 
-                    Case CEnumDefine.EEditFlag.DataDelete
+                    Case CEnumDefine.EEditFlag.Deleted
                         intImageIndex = IMAGE_INDEX_DELETE
 
                     Case Else
@@ -467,19 +467,19 @@ Namespace GUI.MdiChild.AddressSetting
                 For i = 0 To Me.lstTitle.SelectedItems.Count - 1
 
                     Dim pageName As CProgramPageName = SelectedObject(i)
-                    ' NoEdit and DataModify become DataDelete. DataNew, DataReplace and
-                    ' DataRestore fall back to None. None and DataDelete keep their flag.
+                    ' Registered and Modified become Deleted. Appended, OnError and
+                    ' OnErrorDuplicate fall back to NotRegistered. NotRegistered and Deleted keep their flag.
                     Select Case pageName.EditFlag
-                        Case CEnumDefine.EEditFlag.DataModify,
-                             CEnumDefine.EEditFlag.NoEdit
-                            pageName.EditFlag = CEnumDefine.EEditFlag.DataDelete
+                        Case CEnumDefine.EEditFlag.Modified,
+                             CEnumDefine.EEditFlag.Registered
+                            pageName.EditFlag = CEnumDefine.EEditFlag.Deleted
 
-                        Case CEnumDefine.EEditFlag.DataNew
-                            pageName.EditFlag = CEnumDefine.EEditFlag.None
+                        Case CEnumDefine.EEditFlag.Appended
+                            pageName.EditFlag = CEnumDefine.EEditFlag.NotRegistered
 
-                        Case CEnumDefine.EEditFlag.DataReplace,
-                             CEnumDefine.EEditFlag.DataRestore
-                            pageName.EditFlag = CEnumDefine.EEditFlag.None
+                        Case CEnumDefine.EEditFlag.OnError,
+                             CEnumDefine.EEditFlag.OnErrorDuplicate
+                            pageName.EditFlag = CEnumDefine.EEditFlag.NotRegistered
                     End Select
 
                     ' The entry is reset with SetDefault(False) whatever its flag was.
@@ -538,15 +538,15 @@ Namespace GUI.MdiChild.AddressSetting
                             ''元データと比べ変更がない場合、元の状態に戻す
                             .EditFlag = intEditFlag
                         Else
-                            ' Original flags other than NoEdit and None leave the current flag
+                            ' Original flags other than Registered and NotRegistered leave the current flag
                             ' unchanged.
                             Select Case intEditFlag
-                                Case CEnumDefine.EEditFlag.NoEdit
+                                Case CEnumDefine.EEditFlag.Registered
                                     ''元データが登録済みの場合
-                                    .EditFlag = CEnumDefine.EEditFlag.DataModify
-                                Case CEnumDefine.EEditFlag.None
+                                    .EditFlag = CEnumDefine.EEditFlag.Modified
+                                Case CEnumDefine.EEditFlag.NotRegistered
                                     ''元データが未登録の場合
-                                    .EditFlag = CEnumDefine.EEditFlag.DataNew
+                                    .EditFlag = CEnumDefine.EEditFlag.Appended
                             End Select
                         End If
                         .Name = frmAddress.EditPageName(intSelectedObjectIndex).Name

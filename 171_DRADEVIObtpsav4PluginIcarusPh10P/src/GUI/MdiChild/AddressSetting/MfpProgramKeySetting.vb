@@ -339,9 +339,9 @@ Public Class MfpProgramKeySetting
                                           blnAllChecked, _
                                           blnEditChecked)
                 With Me.SelectedObject(0)
-                    ' A key marked DeleteEntry cannot be edited, and it cannot take a paste either
+                    ' A key marked Deleted cannot be edited, and it cannot take a paste either
                     ' (checked below).
-                    If Me.SelectedObject(0).EditFlag = EEditFlag.DeleteEntry Then
+                    If Me.SelectedObject(0).EditFlag = EEditFlag.Deleted Then
                         Call SetEnabledEditButton(False)
                     Else
                         Call SetEnabledEditButton(blnEditChecked)
@@ -356,7 +356,7 @@ Public Class MfpProgramKeySetting
                     Else
                         Call SetEnabledDeleteButton(False)
                         Call Me.SetEnabledCopyButton(False)
-                        If Me.SelectedObject(0).EditFlag = EEditFlag.DeleteEntry Then
+                        If Me.SelectedObject(0).EditFlag = EEditFlag.Deleted Then
                             Call SetEnabledPasteButton(False)
                         Else
                             ' Paste needs a non-empty copy buffer and enough blank rows from the
@@ -711,26 +711,26 @@ Public Class MfpProgramKeySetting
         Dim objOriginalProgramKey As CProgramKey
 
         ' The baseline comes from the DeviceDataB02 collection at the same index and decides which
-        ' EditFlag an edit ends with. If the original slot was DummyData, the baseline is the
-        ' edited key reset to defaults and flagged DummyData, so any value the user sets counts as
+        ' EditFlag an edit ends with. If the original slot was NotRegistered, the baseline is the
+        ' edited key reset to defaults and flagged NotRegistered, so any value the user sets counts as
         ' a change.
         Select Case Me.GetOriginalInfo(intIndex).EditFlag
-            Case EEditFlag.DummyData
+            Case EEditFlag.NotRegistered
                 objOriginalProgramKey = objEditProgramKey.Copy()
                 Call Utility.CProgramKey.SettingDefault(objOriginalProgramKey)
-                objOriginalProgramKey.EditFlag = EEditFlag.DummyData
+                objOriginalProgramKey.EditFlag = EEditFlag.NotRegistered
                 Return objOriginalProgramKey
-            Case EEditFlag.NoEdit
+            Case EEditFlag.Registered
 
-                ' For a key that was deleted in this session (DeleteEntry) over a device key that
-                ' was NoEdit, the baseline is defaults flagged NoEdit rather than the device
+                ' For a key that was deleted in this session (Deleted) over a device key that
+                ' was Registered, the baseline is defaults flagged Registered rather than the device
                 ' values. A key re-entered after deletion is therefore compared against an empty
                 ' key.
                 Select Case objEditProgramKey.EditFlag
-                    Case EEditFlag.DeleteEntry
+                    Case EEditFlag.Deleted
                         objOriginalProgramKey = objEditProgramKey.Copy()
                         Call Utility.CProgramKey.SettingDefault(objOriginalProgramKey)
-                        objOriginalProgramKey.EditFlag = EEditFlag.NoEdit
+                        objOriginalProgramKey.EditFlag = EEditFlag.Registered
                         Return objOriginalProgramKey
 
                     Case Else
@@ -811,19 +811,19 @@ Public Class MfpProgramKeySetting
                             End If
                         End If
                         ' A result equal to the baseline takes back the baseline flag, so undoing
-                        ' every change returns the key to NoEdit or DummyData. Otherwise NoEdit
-                        ' becomes EditData and DummyData becomes NewEntry. Any other flag is left
+                        ' every change returns the key to Registered or NotRegistered. Otherwise Registered
+                        ' becomes Modified and NotRegistered becomes Appended. Any other flag is left
                         ' as the edit form returned it.
                         If .EditProgramKey.Equals(objOriginalInfo) Then
                             .EditProgramKey.EditFlag = objEditFlag
                         Else
                             Select Case objEditFlag
-                                Case EEditFlag.NoEdit
+                                Case EEditFlag.Registered
                                     '未編集のデータはEditFlag=editにする
-                                    .EditProgramKey.EditFlag = EEditFlag.EditData
-                                Case EEditFlag.DummyData
-                                    'DummyDataから編集可能状態になったデータはEditFlag=newとする
-                                    .EditProgramKey.EditFlag = EEditFlag.NewEntry
+                                    .EditProgramKey.EditFlag = EEditFlag.Modified
+                                Case EEditFlag.NotRegistered
+                                    'NotRegisteredから編集可能状態になったデータはEditFlag=newとする
+                                    .EditProgramKey.EditFlag = EEditFlag.Appended
                             End Select
 
                         End If
@@ -884,19 +884,19 @@ Public Class MfpProgramKeySetting
 
                         End With
                         ' The flag rules here are the same as for single-key editing: equal to the
-                        ' baseline restores its flag, NoEdit becomes EditData and DummyData
-                        ' becomes NewEntry.
+                        ' baseline restores its flag, Registered becomes Modified and NotRegistered
+                        ' becomes Appended.
                         objEditFlag = objOriginalInfo.EditFlag
                         'レファレンスをふくめて一致しなければEditFlagをセット
                         If objProgramKey.Equals(objOriginalInfo) Then
                             objProgramKey.EditFlag = objEditFlag
                         Else
                             Select Case objEditFlag
-                                Case EEditFlag.NoEdit
+                                Case EEditFlag.Registered
                                     '未編集のデータはEditFlag=editにする
-                                    objProgramKey.EditFlag = EEditFlag.EditData
-                                Case EEditFlag.DummyData
-                                    objProgramKey.EditFlag = EEditFlag.NewEntry
+                                    objProgramKey.EditFlag = EEditFlag.Modified
+                                Case EEditFlag.NotRegistered
+                                    objProgramKey.EditFlag = EEditFlag.Appended
                             End Select
                         End If
 
@@ -1026,18 +1026,18 @@ Public Class MfpProgramKeySetting
             objProgramKey = Me.SelectedObject(intLoop)
 
             With objProgramKey
-                ' Keys that exist on the device (EditData, NoEdit) become DeleteEntry so the
+                ' Keys that exist on the device (Modified, Registered) become Deleted so the
                 ' deletion is written back. Keys added in this session go straight back to
-                ' DummyData. DummyData and DeleteEntry keys keep their flag.
+                ' NotRegistered. NotRegistered and Deleted keys keep their flag.
                 Select Case .EditFlag
-                    Case EEditFlag.EditData, _
-                         EEditFlag.NoEdit
-                        .EditFlag = EEditFlag.DeleteEntry
-                    Case EEditFlag.NewEntry
-                        .EditFlag = EEditFlag.DummyData
-                    Case EEditFlag.DeleteDummyData, _
-                         EEditFlag.DeleteNewEntry
-                        .EditFlag = EEditFlag.DummyData
+                    Case EEditFlag.Modified, _
+                         EEditFlag.Registered
+                        .EditFlag = EEditFlag.Deleted
+                    Case EEditFlag.Appended
+                        .EditFlag = EEditFlag.NotRegistered
+                    Case EEditFlag.OnError, _
+                         EEditFlag.OnErrorDuplicate
+                        .EditFlag = EEditFlag.NotRegistered
                 End Select
 
                 ' The name and send mode are cleared before SettingDefault is called, and the row
@@ -1154,7 +1154,7 @@ Public Class MfpProgramKeySetting
                 .Item(intObjectIndex) = objPasteProgramKeyCollection.Item(intLoop).Copy()
 
                 With .Item(intObjectIndex)
-                    .EditFlag = EEditFlag.NewEntry
+                    .EditFlag = EEditFlag.Appended
                     .KeyNo = strKeyNo
                     ' The S/MIME address number follows the slot's KeyNo, not the source key's.
                     .SendConfiguration.AddressInfo.SmimeSetting.AddressNo = strKeyNo

@@ -574,15 +574,15 @@ Public Class MfpServerSetting
                 Dim objAuthenticationServerInfo As CAuthenticationServerInfo = SelectedObject(i)
 
                 ' Existing rows become Deleted, and rows added in this session become
-                ' AddedDeleted. Rows already Deleted or AddedDeleted keep their flag, so deleting
+                ' NotRegistered. Rows already Deleted or NotRegistered keep their flag, so deleting
                 ' them again changes nothing.
                 Select Case objAuthenticationServerInfo.EditFlag
-                    Case EEditFlag.Edited, EEditFlag.NoEdited
+                    Case EEditFlag.Modified, EEditFlag.Registered
                         objAuthenticationServerInfo.EditFlag = EEditFlag.Deleted
-                    Case EEditFlag.Added
-                        objAuthenticationServerInfo.EditFlag = EEditFlag.AddedDeleted
-                    Case EEditFlag.AddedEdited, EEditFlag.Imported
-                        objAuthenticationServerInfo.EditFlag = EEditFlag.AddedDeleted
+                    Case EEditFlag.Appended
+                        objAuthenticationServerInfo.EditFlag = EEditFlag.NotRegistered
+                    Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
+                        objAuthenticationServerInfo.EditFlag = EEditFlag.NotRegistered
                 End Select
 
                 ' The default is replaced before the alternate. ChangeAlternateServer skips
@@ -754,8 +754,8 @@ Public Class MfpServerSetting
     ''' <remarks></remarks>
     Private Sub SetServerSettingListEditFlag(ByVal objServerSetting As CServerSetting, ByVal objOriginalServerSetting As CServerSetting)
         ' Recomputes EditFlag after the default or alternate has moved. Positions are zero-based.
-        ' For example, a default moving from "1" to "3" marks rows 0 and 2 Edited if they were
-        ' NoEdited. Added rows are left unchanged.
+        ' For example, a default moving from "1" to "3" marks rows 0 and 2 Modified if they were
+        ' Registered. Appended rows are left unchanged.
         Dim defaultServerModify As Boolean = objServerSetting.DefaultServerModifyFlag
         Dim index As Integer
         Dim originalDefaultServeNumber As Integer = objOriginalServerSetting.DefaultServerNumber() - 1
@@ -766,37 +766,37 @@ Public Class MfpServerSetting
         For index = 0 To objServerSetting.AuthenticationServerInfoList.Count - 1
             Dim serverInfor As CAuthenticationServerInfo = objServerSetting.AuthenticationServerInfoList.Item(index)
             Select Case serverInfor.EditFlag
-                Case EEditFlag.NoEdited
+                Case EEditFlag.Registered
                     If (index = newDefaultServerNumber Or index = originalDefaultServeNumber) Then
                         If newDefaultServerNumber <> originalDefaultServeNumber Then
-                            serverInfor.EditFlag = EEditFlag.Edited
+                            serverInfor.EditFlag = EEditFlag.Modified
                         End If
                     End If
                     If (index = newAlternativeServerNumber Or index = originalDefaultAlternateServerNumber) Then
                         If (newAlternativeServerNumber <> originalDefaultAlternateServerNumber) Then
-                            serverInfor.EditFlag = EEditFlag.Edited
+                            serverInfor.EditFlag = EEditFlag.Modified
                         End If
                     End If
-                Case EEditFlag.Added
+                Case EEditFlag.Appended
                 'do nothing
-                Case EEditFlag.Edited
-                    ' With the default unchanged, an Edited row that again equals its original
-                    ' goes back to NoEdited.
+                Case EEditFlag.Modified
+                    ' With the default unchanged, a Modified row that again equals its original
+                    ' goes back to Registered.
                     If newDefaultServerNumber = originalDefaultServeNumber Then
                         If objServerSetting.AuthenticationServerInfoList.Item(index).Equals(objOriginalServerSetting.AuthenticationServerInfoList.Item(index)) Then
-                            serverInfor.EditFlag = EEditFlag.NoEdited
+                            serverInfor.EditFlag = EEditFlag.Registered
                         End If
                     Else
-                        ' With the default moved, the old and new default rows stay Edited. Any
-                        ' other row goes back to NoEdited once it equals its original.
+                        ' With the default moved, the old and new default rows stay Modified. Any
+                        ' other row goes back to Registered once it equals its original.
                         If Not (index = newDefaultServerNumber) And Not (index = originalDefaultServeNumber) Then
                             If objServerSetting.AuthenticationServerInfoList.Item(index).Equals(objOriginalServerSetting.AuthenticationServerInfoList.Item(index)) Then
-                                serverInfor.EditFlag = EEditFlag.NoEdited
+                                serverInfor.EditFlag = EEditFlag.Registered
                             End If
                         End If
                         If Not (index = newAlternativeServerNumber) And Not (index = originalDefaultAlternateServerNumber) Then
                             If objServerSetting.AuthenticationServerInfoList.Item(index).Equals(objOriginalServerSetting.AuthenticationServerInfoList.Item(index)) Then
-                                serverInfor.EditFlag = EEditFlag.NoEdited
+                                serverInfor.EditFlag = EEditFlag.Registered
                             End If
                         End If
                     End If
@@ -820,7 +820,7 @@ Public Class MfpServerSetting
         ' A deleted slot has no usable server type. The user chooses one first, with
         ' "ActiveDirectory" preselected, and cancelling leaves without opening an edit form.
         Select Case Me.GetObject(intObjectIndex).EditFlag
-            Case EEditFlag.Deleted, EEditFlag.AddedDeleted
+            Case EEditFlag.Deleted, EEditFlag.NotRegistered
                 Try
                     Dim Result As Integer
 
@@ -946,8 +946,8 @@ Public Class MfpServerSetting
 
     ''' <summary>
     ''' If the dialog result equals the original, the entry takes the original's flag, so undoing
-    ''' every change clears the edit state. Otherwise NoEdited becomes Edited, AddedDeleted becomes
-    ''' Added, and any other flag keeps the value on the edited copy.
+    ''' every change clears the edit state. Otherwise Registered becomes Modified, NotRegistered becomes
+    ''' Appended, and any other flag keeps the value on the edited copy.
     ''' </summary>
     Private Sub DialogToObject(ByRef objAuthenticationServerInfo As CAuthenticationServerInfo, ByVal intObjectIndex As Integer)
         Dim nodeEditFlag As EEditFlag = GetOriginalInfo(intObjectIndex).EditFlag
@@ -955,10 +955,10 @@ Public Class MfpServerSetting
             objAuthenticationServerInfo.EditFlag = nodeEditFlag
         Else
             Select Case nodeEditFlag
-                Case EEditFlag.NoEdited
-                    objAuthenticationServerInfo.EditFlag = EEditFlag.Edited
-                Case EEditFlag.AddedDeleted
-                    objAuthenticationServerInfo.EditFlag = EEditFlag.Added
+                Case EEditFlag.Registered
+                    objAuthenticationServerInfo.EditFlag = EEditFlag.Modified
+                Case EEditFlag.NotRegistered
+                    objAuthenticationServerInfo.EditFlag = EEditFlag.Appended
             End Select
         End If
         ' The list slot is replaced with the edited copy. The list keeps no reference to the

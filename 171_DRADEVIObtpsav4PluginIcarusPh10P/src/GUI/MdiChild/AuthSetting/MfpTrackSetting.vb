@@ -333,7 +333,7 @@ Public Class MfpTrackSetting
 
             chForm = New Track.FEdit(m_ParameterInfo, m_DeviceInfo, True)
             objNewTrackInfo.IsDisplayValue = False
-            objNewTrackInfo.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag._Add
+            objNewTrackInfo.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             With chForm
                 ' The new entry would take the position after the last row. The form gets separate
                 ' copies so that a cancelled dialog leaves objNewTrackInfo unchanged.
@@ -342,7 +342,7 @@ Public Class MfpTrackSetting
                 .OriginalTrackInfo = objNewTrackInfo.Copy
                 .TrackBoxCount = 0
                 If .ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    .EditTrackInfo.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag._New
+                    .EditTrackInfo.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
                     .EditTrackInfo.IsDisplayValue = True
                     m_DeviceInfo.DeviceData.Authentication.TrackCollection.Add(.EditTrackInfo)
 
@@ -455,18 +455,18 @@ Public Class MfpTrackSetting
                                 myIndex, _
                                 m_DeviceInfo.DeviceData.Authentication.TrackCollection, _
                                 strMsg) = False Then
-                objTrack.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag._ErrorStatus
+                objTrack.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnError
             Else
                 ' A position past the end of the device original can only hold an entry added in
                 ' this session, so it is New. For example, with 10 original entries, index 10 is
                 ' New. Otherwise equality with the original decides between Normal and Update.
                 If myIndex + 1 > GetOriginalCollection.Count Then
-                    objTrack.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag._New
+                    objTrack.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
                 Else
                     If objTrack.Equals(GetOriginalInfo(myIndex)) Then
-                        objTrack.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag._Normal
+                        objTrack.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
                     Else
-                        objTrack.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag._Update
+                        objTrack.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
                 End If
             End If
@@ -539,7 +539,7 @@ Public Class MfpTrackSetting
                 If Me.GetObject(myIndex).IsError Then
                     tmpTrackInfo = New v4.DataObjectV65.Device.UserAuth.CTrackInfo()
                     tmpTrackInfo.SetDefault()
-                ElseIf Me.GetObject(myIndex).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag._New Then
+                ElseIf Me.GetObject(myIndex).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     'C101PSD-454
                     'オブジェクトは新規追加には、EDITFLAG＝１の場合、
                     'オリジナルはDEFAULTで差異を提示する必要あり。
@@ -556,12 +556,12 @@ Public Class MfpTrackSetting
                 If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                     '[ID:0000799] 既存の新規はNew（オープン時）に
                     If myIndex + 1 > GetOriginalCollection.Count Then
-                        .EditTrackInfo.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag._New
+                        .EditTrackInfo.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
                     Else
                         If .EditTrackInfo.Equals(GetOriginalInfo(myIndex)) Then
-                            .EditTrackInfo.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag._Normal
+                            .EditTrackInfo.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
                         Else
-                            .EditTrackInfo.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag._Update
+                            .EditTrackInfo.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                         End If
                     End If
                     Me.GetObject(myIndex) = .EditTrackInfo
@@ -624,10 +624,10 @@ Public Class MfpTrackSetting
                     If .UserBoxList.Item(intIndex).TrackID.Equals(objTrack.TrackSetting.TrackID) Then
                         If .UserBoxList.Item(intIndex).ComInf.BoxAttribute.Attribute = "Group" Then
                             If BoxOption = "Delete" Then '部門に属するボックスを削除する
-                                .UserBoxList.Item(intIndex).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag._Delete
+                                .UserBoxList.Item(intIndex).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 blnExist = True
                             ElseIf BoxOption = "Public" Then '部門に属するボックスを公開する
-                                .UserBoxList.Item(intIndex).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag._Update
+                                .UserBoxList.Item(intIndex).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                                 .UserBoxList.Item(intIndex).ComInf.BoxAttribute.Attribute = "Public"
                                 .UserBoxList.Item(intIndex).CreateInf.UserName = ""
                                 blnExist = True
@@ -726,7 +726,7 @@ Public Class MfpTrackSetting
                     lstTrack.Items(i).Remove()
                 Else
                     '元は新規じゃない場合他の値を削除したArrayにセットする
-                    .EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag._Delete
+                    .EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
                     .TrackSetting.TrackID = tempID
                     ' With no box dialog shown, no selected entry owned a box, and the option
                     ' falls back to Public.
@@ -956,9 +956,9 @@ Public Class MfpTrackSetting
         For Each objListViewItem In lstTrack.SelectedItems
             Dim objTrack As v4.DataObjectV65.Device.UserAuth.CTrackInfo = Me.GetObject(GetObjectIndex(objListViewItem))
             Select Case objTrack.EditFlag
-                Case v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag._ErrorStatus
+                Case v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnError
                     Return True
-                Case v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag._ErrorAddPublicBox
+                Case v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return True
             End Select
         Next
@@ -1413,7 +1413,7 @@ Public Class MfpTrackSetting
                         ' The new ID is the collection count after the append. With 7 entries
                         ' before the paste, the appended one becomes the 8th and gets ID "8".
                         NewTrackID = m_DeviceInfo.DeviceData.Authentication.TrackCollection.Count.ToString
-                        EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag._New
+                        EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
                     End If
                 Else
                     ' Update
@@ -1421,7 +1421,7 @@ Public Class MfpTrackSetting
                     ' An overwritten slot keeps its own TrackID, because the pasted copy would
                     ' otherwise carry the source entry's ID.
                     NewTrackID = .Item(intStartObjIndex).TrackSetting.TrackID
-                    EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag._Update
+                    EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                     .Item(intStartObjIndex) = objPasteItems.Item(intI).Copy
                 End If
 
@@ -1441,7 +1441,7 @@ Public Class MfpTrackSetting
                                  intStartObjIndex, _
                                  m_DeviceInfo.DeviceData.Authentication.TrackCollection, strErrorMsg) = False Then
                     ' NG 
-                    .Item(intStartObjIndex).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag._ErrorStatus
+                    .Item(intStartObjIndex).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnError
                 End If
 
             End With
@@ -1538,15 +1538,15 @@ Public Class MfpTrackSetting
                         ' Only Normal and Update flags are switched, depending on whether the user
                         ' now equals the device copy found by AuthNo. Other flags stay as they
                         ' are.
-                        If mUser.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag._Normal Then
+                        If mUser.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered Then
                             '変更があったら、ステータスを更新(ビットマップ表示の更新に必要)
                             If userInfo IsNot Nothing AndAlso Not mUser.Equals(userInfo) Then
-                                mUser.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag._Update
+                                mUser.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                             End If
-                        ElseIf mUser.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag._Update Then
+                        ElseIf mUser.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified Then
                             '変更がないなら、ステータスを更新(ビットマップ表示の更新に必要)
                             If userInfo IsNot Nothing AndAlso mUser.Equals(userInfo) Then
-                                mUser.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag._Normal
+                                mUser.EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
                             End If
                         End If
                     End If

@@ -497,7 +497,7 @@ Namespace GUI.MdiChild.AuthSetting
 
                     If .ShowDialog() = Windows.Forms.DialogResult.OK Then
 
-                        .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Add
+                        .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended
                         .EditUserInfo.IsDisplayValue = True
 
                         '追加の場合はデータの表示を行う
@@ -714,17 +714,17 @@ Namespace GUI.MdiChild.AuthSetting
 
                 '入力チェック
                 If Not Utility.CUser.Validator(objData, m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Security, m_DeviceInfo.DeviceData.Authentication.AuthSetting, j, m_DeviceInfo.DeviceData.Authentication.UserCollection, m_DeviceInfo.DeviceData.Authentication.TrackCollection, Utility.CUser.IsVisibleTrackSetting(m_DeviceInfo), strIconID, m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting) Then
-                    objData.EditFlag = CEnumDefine.EEditFlag.Error
+                    objData.EditFlag = CEnumDefine.EEditFlag.OnError
 
                 ElseIf j + 1 > GetOriginalCollection.Count Then
-                    objData.EditFlag = CEnumDefine.EEditFlag.Add
+                    objData.EditFlag = CEnumDefine.EEditFlag.Appended
 
                 ElseIf objData.Equals(GetOriginalInfo(j)) Then
 
-                    objData.EditFlag = CEnumDefine.EEditFlag.None
+                    objData.EditFlag = CEnumDefine.EEditFlag.Registered
 
                 Else
-                    objData.EditFlag = CEnumDefine.EEditFlag.Update
+                    objData.EditFlag = CEnumDefine.EEditFlag.Modified
 
                 End If
 
@@ -890,7 +890,7 @@ Namespace GUI.MdiChild.AuthSetting
                     objOriginal = New CUserInfo
                     objOriginal.SetDefault()
 
-                ElseIf GetObject(intIndex).EditFlag = CEnumDefine.EEditFlag.Add Then
+                ElseIf GetObject(intIndex).EditFlag = CEnumDefine.EEditFlag.Appended Then
 
                     objOriginal = New CUserInfo
                     objOriginal.SetDefault()
@@ -909,14 +909,14 @@ Namespace GUI.MdiChild.AuthSetting
                 If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                     'EditFlagの設定
                     If intIndex + 1 > GetOriginalCollection.Count Then
-                        .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Add
+                        .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended
 
                     ElseIf .EditUserInfo.Equals(GetOriginalInfo(intIndex)) Then
 
-                        .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.None
+                        .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Registered
 
                     Else
-                        .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Update
+                        .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified
                     End If
                     GetObject(intIndex) = .EditUserInfo
 
@@ -990,11 +990,11 @@ Namespace GUI.MdiChild.AuthSetting
                     If .UserBoxList(i).ComInf.BoxAttribute.Attribute = "Private" Then
                         ' Box削除
                         If BoxOption = "Delete" Then
-                            .UserBoxList(i).EditFlag = CEnumDefine.EEditFlag.Delete
+                            .UserBoxList(i).EditFlag = CEnumDefine.EEditFlag.Deleted
                             UpdataBoxStatus4DeleteUser = True
                         ' Box残す
                         ElseIf BoxOption = "Public" Then
-                            .UserBoxList(i).EditFlag = CEnumDefine.EEditFlag.Update
+                            .UserBoxList(i).EditFlag = CEnumDefine.EEditFlag.Modified
                             .UserBoxList(i).ComInf.BoxAttribute.Attribute = "Public"
                             .UserBoxList(i).CreateInf.UserName = ""
                             UpdataBoxStatus4DeleteUser = True
@@ -1075,7 +1075,7 @@ Namespace GUI.MdiChild.AuthSetting
 
                         ' No original record means the user was added in this session, so it is
                         ' dropped from the collection and the list at once. Users read from the
-                        ' device stay in the collection, flagged Delete.
+                        ' device stay in the collection, flagged Deleted.
                         If objOriginalInfo Is Nothing Then
 
                             m_DeviceInfo.DeviceData.Authentication.UserCollection.Remove(objUserInfo)
@@ -1087,7 +1087,7 @@ Namespace GUI.MdiChild.AuthSetting
                             lstUser.Items(intSelectedIndex).Remove()
 
                         Else
-                            .EditFlag = CEnumDefine.EEditFlag.Delete
+                            .EditFlag = CEnumDefine.EEditFlag.Deleted
                             .AuthUserSetting.AuthNo = strAuthNo
                             ' BoxOption is still empty when no selected user owned a box and the
                             ' plain prompt was used. The user is then recorded with "Public".
@@ -1287,7 +1287,7 @@ Namespace GUI.MdiChild.AuthSetting
             SetEnabledPasteButton(IsAuthTypeDevice() And IsExistCopyData(objDataEmptyStatus))
             SetEnabledSetDispItemButton(True)
 
-            ' Any selected row flagged Error or ErrorAdd disables copy, whatever the cases above
+            ' Any selected row flagged OnError or OnErrorDuplicate disables copy, whatever the cases above
             ' set.
             If isSelectedErrorData() = True Then
                 SetEnabledCopyButton(False)
@@ -1319,9 +1319,9 @@ Namespace GUI.MdiChild.AuthSetting
                 Dim selObj As CUserInfo
                 selObj = Me(GetObjectIndex(itm))
                 Select Case selObj.EditFlag
-                    Case CEnumDefine.EEditFlag.Error
+                    Case CEnumDefine.EEditFlag.OnError
                         Return True
-                    Case CEnumDefine.EEditFlag.ErrorAdd
+                    Case CEnumDefine.EEditFlag.OnErrorDuplicate
                         Return True
                 End Select
             Next
@@ -1902,7 +1902,7 @@ Namespace GUI.MdiChild.AuthSetting
                         ' An appended user gets its new position in the collection as AuthNo, e.g.
                         ' the 8th user gets "8".
                         strMsg = m_DeviceInfo.DeviceData.Authentication.UserCollection.Count.ToString
-                        objEditFlag = CEnumDefine.EEditFlag.Add
+                        objEditFlag = CEnumDefine.EEditFlag.Appended
                     End With
                 Else
                     With m_DeviceInfo.DeviceData.Authentication.UserCollection
@@ -1912,7 +1912,7 @@ Namespace GUI.MdiChild.AuthSetting
                         ' An overwritten row keeps the AuthNo it already had; the pasted copy
                         ' takes it over below.
                         strMsg = .Item(intUserInfoIndex).AuthUserSetting.AuthNo
-                        objEditFlag = CEnumDefine.EEditFlag.Update
+                        objEditFlag = CEnumDefine.EEditFlag.Modified
                         .Item(intUserInfoIndex) = objUserList.Item(intSourceIndex).Copy()
                     End With
                 End If
@@ -1930,7 +1930,7 @@ Namespace GUI.MdiChild.AuthSetting
 
                     If Utility.CUser.Validator(.Item(intUserInfoIndex), m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Security, m_DeviceInfo.DeviceData.Authentication.AuthSetting, intUserInfoIndex, m_DeviceInfo.DeviceData.Authentication.UserCollection, m_DeviceInfo.DeviceData.Authentication.TrackCollection, Utility.CUser.IsVisibleTrackSetting(m_DeviceInfo), struserNo, m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting) = False Then
 
-                        .Item(intUserInfoIndex).EditFlag = CEnumDefine.EEditFlag.Error
+                        .Item(intUserInfoIndex).EditFlag = CEnumDefine.EEditFlag.OnError
 
                     End If
 
@@ -2158,7 +2158,7 @@ Namespace GUI.MdiChild.AuthSetting
                         objUserInfo.UserAuthData.DeviceAuthMethod = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod
                         'Dataに変更があった場合、EditFlagノーマルの場合更新状態にする(Same確認用)
                         If objOriginalInfo IsNot Nothing AndAlso Not GetOriginalInfo(GetObjectIndex(itm)).Equals(objUserInfo) Then
-                            objUserInfo.EditFlag = CEnumDefine.EEditFlag.Update
+                            objUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified
                         End If
                         GetObject(GetObjectIndex(itm)) = objUserInfo
                     End If

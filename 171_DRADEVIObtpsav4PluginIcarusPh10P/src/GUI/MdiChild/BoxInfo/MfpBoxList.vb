@@ -163,13 +163,13 @@ Public Class MfpBoxList
                     ' Item number 0 has no case in GetItemData and yields an empty string. The
                     ' status text below then replaces it.
                     objListItem = .Items.Add(GetItemData(UserBoxObject(i), 0))
-                    If UserBoxObject(i).EditFlag = CEnumDefine.EEditFlag.eDeleted Then
-                        objListItem.Text = m_ParameterInfo.GetStatusMessage(CEnumDefine.EEditFlag.eDeleted)
-                    ElseIf UserBoxObject(i).EditFlag = CEnumDefine.EEditFlag.eNormal Then
-                        objListItem.Text = m_ParameterInfo.GetStatusMessage(CEnumDefine.EEditFlag.eNormal)
+                    If UserBoxObject(i).EditFlag = CEnumDefine.EEditFlag.Deleted Then
+                        objListItem.Text = m_ParameterInfo.GetStatusMessage(CEnumDefine.EEditFlag.Deleted)
+                    ElseIf UserBoxObject(i).EditFlag = CEnumDefine.EEditFlag.Registered Then
+                        objListItem.Text = m_ParameterInfo.GetStatusMessage(CEnumDefine.EEditFlag.Registered)
                     Else
                         ' Any edit flag other than deleted or normal is shown as new.
-                        objListItem.Text = m_ParameterInfo.GetStatusMessage(CEnumDefine.EEditFlag.eNew)
+                        objListItem.Text = m_ParameterInfo.GetStatusMessage(CEnumDefine.EEditFlag.Appended)
                     End If
 
                     With objListItem

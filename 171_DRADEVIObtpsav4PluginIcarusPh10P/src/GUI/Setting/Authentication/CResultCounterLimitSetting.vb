@@ -415,8 +415,8 @@ Namespace GUI.Setting.Authentication
 
                 ' トータル、カラー、白黒の変更フラグ
                 Dim blnFlgTotal As Boolean = False
-                ' These flags record which limits were written. Only a write moves SELECT_DB to
-                ' NONE below; other EditFlag values, such as INSERT_DB, stay unchanged.
+                ' These flags record which limits were written. Only a write moves Registered to
+                ' Modified below; other EditFlag values, such as Appended, stay unchanged.
                 Dim blnFlgColor As Boolean = False
                 Dim blnFlgBw As Boolean = False
 
@@ -484,10 +484,10 @@ Namespace GUI.Setting.Authentication
 
                 ' トータルかカラーかモノクロのリミットのいずれかを変更する場合
                 If (blnFlgTotal Or blnFlgColor Or blnFlgBw) AndAlso
-                    (.EditFlag = EEditFlag.SELECT_DB) Then
+                    (.EditFlag = EEditFlag.Registered) Then
 
                     ' 既存データかつユーザー情報を変更する場合
-                    .EditFlag = EEditFlag.NONE
+                    .EditFlag = EEditFlag.Modified
 
                 End If
 
@@ -510,7 +510,7 @@ Namespace GUI.Setting.Authentication
 
                 ' トータル、カラー、白黒の変更フラグ
                 Dim blnFlgTotal As Boolean = False
-                ' Only a written limit moves SELECT_DB to NONE below; other EditFlag values stay
+                ' Only a written limit moves Registered to Modified below; other EditFlag values stay
                 ' unchanged.
                 Dim blnFlgColor As Boolean = False
                 Dim blnFlgBw As Boolean = False
@@ -576,10 +576,10 @@ Namespace GUI.Setting.Authentication
 
                 ' トータルかカラーかモノクロのリミットのいずれかを変更する場合
                 If (blnFlgTotal Or blnFlgColor Or blnFlgBw) AndAlso
-                    (.EditFlag = EEditFlag.SELECT_DB) Then
+                    (.EditFlag = EEditFlag.Registered) Then
 
                     ' 既存データかつユーザー情報を変更する場合
-                    .EditFlag = EEditFlag.NONE
+                    .EditFlag = EEditFlag.Modified
 
                 End If
 
@@ -602,8 +602,8 @@ Namespace GUI.Setting.Authentication
                 End If
 
                 ' 新規の場合は、処理を行わない
-                If .EditFlag = EEditFlag.INSERT_DB Then
-                    ' Records flagged INSERT_DB are skipped, so IsExecuteCounterClear is not set
+                If .EditFlag = EEditFlag.Appended Then
+                    ' Records flagged Appended are skipped, so IsExecuteCounterClear is not set
                     ' on them.
                     Exit Sub
                 End If
@@ -612,10 +612,10 @@ Namespace GUI.Setting.Authentication
                 .IsExecuteCounterClear = True
 
                 ' DBに既に登録されていた場合は、更新として登録する
-                If .EditFlag = EEditFlag.SELECT_DB Then
-                    ' Only SELECT_DB changes to NONE; any other EditFlag is kept while the clear
+                If .EditFlag = EEditFlag.Registered Then
+                    ' Only Registered changes to Modified; any other EditFlag is kept while the clear
                     ' flag is still set.
-                    .EditFlag = EEditFlag.NONE
+                    .EditFlag = EEditFlag.Modified
                 End If
 
             End With
@@ -637,8 +637,8 @@ Namespace GUI.Setting.Authentication
                 End If
 
                 ' 新規の場合は、処理を行わない
-                If .EditFlag = EEditFlag.INSERT_DB Then
-                    ' INSERT_DB records are skipped and keep IsExecuteCounterClear unchanged.
+                If .EditFlag = EEditFlag.Appended Then
+                    ' Appended records are skipped and keep IsExecuteCounterClear unchanged.
                     Exit Sub
                 End If
 
@@ -646,9 +646,9 @@ Namespace GUI.Setting.Authentication
                 .IsExecuteCounterClear = True
 
                 ' DBに既に登録されていた場合は、更新として登録する
-                If .EditFlag = EEditFlag.SELECT_DB Then
-                    ' Only SELECT_DB changes to NONE; any other EditFlag is kept.
-                    .EditFlag = EEditFlag.NONE
+                If .EditFlag = EEditFlag.Registered Then
+                    ' Only Registered changes to Modified; any other EditFlag is kept.
+                    .EditFlag = EEditFlag.Modified
                 End If
             End With
 

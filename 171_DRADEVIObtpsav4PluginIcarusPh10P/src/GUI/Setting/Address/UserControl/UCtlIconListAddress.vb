@@ -74,7 +74,7 @@ Public Class UCtlIconListAddress
     ''' <remarks></remarks>
     Public ReadOnly Property ImageIndexNoEntry() As Integer
         Get
-            ' Same value returned for a CAbbr or CProgramKey whose EditFlag is NO_ENTRY, so
+            ' Same value returned for a CAbbr or CProgramKey whose EditFlag is NotRegistered, so
             ' callers can compare against it.
             Return IMAGE_INDEX_NO_ENTRY
         End Get
@@ -97,9 +97,9 @@ Public Class UCtlIconListAddress
             Select Case .EditFlag
                 ' The edit state wins over the send type. An empty or deleted entry shows its
                 ' state icon whatever its send mode.
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NO_ENTRY
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     intRet = IMAGE_INDEX_NO_ENTRY
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
                     '　DELETE
                     intRet = IMAGE_INDEX_DELETE
                 Case Else
@@ -154,9 +154,9 @@ Public Class UCtlIconListAddress
 
             '　項目毎のEditFlag値によりチェック
             Select Case .EditFlag
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NO_ENTRY
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     intRet = IMAGE_INDEX_NO_ENTRY
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
                     '　DELETE
                     intRet = IMAGE_INDEX_DELETE
 
@@ -183,9 +183,9 @@ Public Class UCtlIconListAddress
         With objProgramKey
             '　項目毎のEditFlag値によりチェック
             Select Case .EditFlag
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NO_ENTRY
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     intRet = IMAGE_INDEX_NO_ENTRY
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
                     '　DELETE
                     intRet = IMAGE_INDEX_DELETE
                 Case Else

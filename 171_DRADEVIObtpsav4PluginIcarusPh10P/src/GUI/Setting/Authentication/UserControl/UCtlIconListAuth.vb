@@ -58,15 +58,15 @@ Public Class UCtlIconListAuth
     '使用するイメージファイルの添え字を返す
     Public Overloads Shared Function GetImageIndex(ByVal objTrackInfo As DataObjectV65.Device.UserAuth.CTrackInfo) As Integer
 
-        ' The Delete mark overrides the entry kind. An entry flagged Add shows the same empty icon
+        ' The Deleted mark overrides the entry kind. An entry flagged NotRegistered shows the same empty icon
         ' as no entry. A Nothing argument throws when EditFlag is read.
         Dim intRet As Integer = IMAGE_INDEX_NO_ENTRY
 
         With objTrackInfo
             Select Case .EditFlag
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
                     intRet = IMAGE_INDEX_DELETE
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     intRet = IMAGE_INDEX_NO_ENTRY
                 Case Else
                     intRet = IMAGE_INDEX_Track
@@ -84,9 +84,9 @@ Public Class UCtlIconListAuth
 
         With objUserInfo
             Select Case .EditFlag
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
                     intRet = IMAGE_INDEX_DELETE
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     intRet = IMAGE_INDEX_NO_ENTRY
                 Case Else
                     intRet = IMAGE_INDEX_User
@@ -104,9 +104,9 @@ Public Class UCtlIconListAuth
 
         With objAuthenticationServerInfo
             Select Case .EditFlag
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
                     intRet = IMAGE_INDEX_DELETE
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     intRet = IMAGE_INDEX_NO_ENTRY
                 Case Else
                     ' Server types other than the four listed fall back to the empty icon.
