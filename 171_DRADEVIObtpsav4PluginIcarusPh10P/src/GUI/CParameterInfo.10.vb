@@ -17,8 +17,7 @@ Partial Public Class CParameterInfo
 #Region " Display Resource "
 
     ''' <summary>
-    ''' This reads SimpleAuthenticateMode. Card, biometric and office modes are only mapped in the
-    ''' _MideVan variant.
+    ''' This reads SimpleAuthenticateMode.
     ''' </summary>
     Public Function GetAuthModeDisplayExpression(ByVal objAuthSetting As DataObjectV65.Device.UserAuth.CAuthSetting) As String
         '-----------------------------------------------------------------------
@@ -38,10 +37,6 @@ Partial Public Class CParameterInfo
                 Return CResource.GetResource("AuthModeSimple_UserAuth", "", "")
             Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-            ' USBMemory returns "", the same as an unknown mode, so the caller gets no label for
-            ' it.
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple.USBMemory
-                Return ""
             Case Else
                 Return ""
         End Select
@@ -66,22 +61,10 @@ Partial Public Class CParameterInfo
                 Return CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
             Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                 Return CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
-            ' Card, biometric and office modes share the plain user authentication label. The list
-            ' therefore cannot tell them apart from UserAuth.
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth, _
-                 DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CardAuth, _
-                 DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Biometric, _
-                 DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Office
+            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth
                 Return CResource.GetResource("AuthModeSimple_UserAuth", "", "")
-            ' In the same way, every AndTrack mode shows the UserAuthAndTrack label.
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, _
-                 DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CardAuthAndTrack, _
-                 DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.BiometricAndTrack, _
-                 DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.OfficeAndTrack
+            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                 Return CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UsbKeyboard
-                ' 互換性維持の為vbnullstringではなく、そのまま返す
-                Return ""
             Case Else
                 Return ""
         End Select
@@ -140,8 +123,6 @@ Partial Public Class CParameterInfo
                 Return True
             Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple.USBMemory
-                Return False
             Case Else
                 Return False
         End Select
@@ -172,20 +153,6 @@ Partial Public Class CParameterInfo
                 Return True
             Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                 Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Office
-                Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.OfficeAndTrack
-                Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CardAuth
-                Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CardAuthAndTrack
-                Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Biometric
-                Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.BiometricAndTrack
-                Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UsbKeyboard
-                Return False
             Case Else
                 Return False
         End Select
@@ -204,13 +171,9 @@ Partial Public Class CParameterInfo
         '-----------------------------------------------------------------------
 
         Select Case objAuthSetting.AuthenticateMode
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthMode.Server, _
-                DataObjectV65.Device.UserAuth.CAuthSetting.EAuthMode.IccardAuth, _
-                DataObjectV65.Device.UserAuth.CAuthSetting.EAuthMode.FingerVein
+            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthMode.Server
                 Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthMode.MiddleServer, _
-                DataObjectV65.Device.UserAuth.CAuthSetting.EAuthMode.ExtentionServer, _
-                DataObjectV65.Device.UserAuth.CAuthSetting.EAuthMode.DeviceAndExtServer
+            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthMode.MiddleServer
                 Return True
             Case Else
                 Return False
@@ -230,12 +193,7 @@ Partial Public Class CParameterInfo
         '-----------------------------------------------------------------------
 
         Select Case objAuthSetting.AuthenticateMode
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthMode.Server, _
-                 DataObjectV65.Device.UserAuth.CAuthSetting.EAuthMode.ExtentionServer, _
-                 DataObjectV65.Device.UserAuth.CAuthSetting.EAuthMode.DeviceAndExtServer, _
-                 DataObjectV65.Device.UserAuth.CAuthSetting.EAuthMode.Biometric, _
-                 DataObjectV65.Device.UserAuth.CAuthSetting.EAuthMode.IccardAuth, _
-                 DataObjectV65.Device.UserAuth.CAuthSetting.EAuthMode.FingerVein
+            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthMode.Server
                 If objAuthDeviceSetting.DeviceAuthMethod = "CardAuth" Then
                     Return True
                 Else
@@ -259,12 +217,7 @@ Partial Public Class CParameterInfo
         '-----------------------------------------------------------------------
 
         Select Case objAuthSetting.AuthenticateMode
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthMode.Server, _
-                    DataObjectV65.Device.UserAuth.CAuthSetting.EAuthMode.ExtentionServer, _
-                    DataObjectV65.Device.UserAuth.CAuthSetting.EAuthMode.DeviceAndExtServer, _
-                    DataObjectV65.Device.UserAuth.CAuthSetting.EAuthMode.Biometric, _
-                    DataObjectV65.Device.UserAuth.CAuthSetting.EAuthMode.IccardAuth, _
-                    DataObjectV65.Device.UserAuth.CAuthSetting.EAuthMode.FingerVein
+            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthMode.Server
                 If objAuthSetting.PrintEasyAuthentication.IsEnable Then
                     Return True
                 Else
@@ -299,8 +252,6 @@ Partial Public Class CParameterInfo
                 Return False
             Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple.USBMemory
-                Return False
             Case Else
                 Return False
         End Select
@@ -329,14 +280,6 @@ Partial Public Class CParameterInfo
                 Return False
             Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                 Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.OfficeAndTrack
-                Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.BiometricAndTrack
-                Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CardAuthAndTrack
-                Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UsbKeyboard
-                Return False
             Case Else
                 Return False
         End Select
@@ -361,22 +304,6 @@ Partial Public Class CParameterInfo
                 Return True
             Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                 Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.USBMemory
-                Return False
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CardAuth
-                Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CardAuthAndTrack
-                Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Biometric
-                Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.BiometricAndTrack
-                Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Office
-                Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.OfficeAndTrack
-                Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UsbKeyboard
-                Return False
             Case Else
                 Return True
         End Select
@@ -400,22 +327,6 @@ Partial Public Class CParameterInfo
                 Return True
             Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                 Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.USBMemory
-                Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CardAuth
-                Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CardAuthAndTrack
-                Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Biometric
-                Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.BiometricAndTrack
-                Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Office
-                Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.OfficeAndTrack
-                Return True
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UsbKeyboard
-                Return False
             Case Else
                 ' Only this variant checks AuthType for modes not listed above. "None" and
                 ' "ExtentionServer" give False, and any other AuthType, including an empty one,

@@ -850,7 +850,7 @@ Namespace GUI
         Public Function IsTrackTypePassword(ByVal objDeviceInfo As CDevice) As Boolean
 
             ' Has no Try, so a missing link in the authentication chain throws to the caller.
-            If objDeviceInfo.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = Device.UserAuth.CAuthSetting.EAuthModeSimple.Password Then
+            If objDeviceInfo.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
 
                 Return True
 

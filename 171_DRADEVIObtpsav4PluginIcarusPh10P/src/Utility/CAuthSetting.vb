@@ -494,8 +494,6 @@ Namespace Utility
             ' its scaled value. Track and NoAuth always end at "0", and UserAuth always gets the
             ' full MaxEntry. Any other mode keeps AssignedAuthUser as it was.
             Select Case objAuthSetting.SimpleAuthenticateMode
-                Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple.Track, DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple.NoAuth
-                    objAuthSetting.AuthMode.AssignedAuthUser = "0"
                 Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     objAuthSetting.AuthMode.AssignedAuthUser = objAuthentication.AuthCapability.MaxEntry
             End Select

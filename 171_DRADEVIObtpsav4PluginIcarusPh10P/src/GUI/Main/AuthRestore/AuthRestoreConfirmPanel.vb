@@ -93,11 +93,9 @@ Partial Public Class AuthRestoreConfirmPanel
                 Return False
             Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                 Return False
-            Case CAuthSetting.EAuthModeSimple.User, _
-                 CAuthSetting.EAuthModeSimple.UserTrackAccount
+            Case CAuthSetting.EAuthModeSimple.UserAuth, _
+                 CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True
-            Case CAuthSetting.EAuthModeSimple.ExPIN
-                Return False
             Case Else
                 Return False
         End Select
@@ -116,12 +114,10 @@ Partial Public Class AuthRestoreConfirmPanel
                 Return True
             Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                 Return True
-            Case CAuthSetting.EAuthModeSimple.User
+            Case CAuthSetting.EAuthModeSimple.UserAuth
                 Return False
-            Case CAuthSetting.EAuthModeSimple.UserTrackAccount
+            Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True
-            Case CAuthSetting.EAuthModeSimple.ExPIN
-                Return False
             Case Else
                 Return False
         End Select
@@ -168,16 +164,11 @@ Partial Public Class AuthRestoreConfirmPanel
     End Function
 
     Private Sub SetAuthenticateMode()
-        If m_AuthRestoreSetting.Device.DeviceDataB01.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserPassword OrElse _
-           m_AuthRestoreSetting.Device.DeviceDataB01.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.ExPINPassword OrElse _
-           m_AuthRestoreSetting.Device.DeviceDataB01.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.ExPINPasswordTrackAccount Then
-            Dim authMode As CAuthSetting.EAuthModeSimple = m_AuthRestoreSetting.Device.DeviceDataB01.Authentication.AuthSetting.SimpleAuthenticateMode
-        End If
     End Sub
 
     ''' <summary>
-    ''' Groups the detailed backup modes into four captions. The password and ExPIN variants share
-    ''' the caption of their base mode. Unknown and any unlisted mode show an empty string.
+    ''' Groups the backup modes into four captions. ErrorMode and any unlisted mode show an empty
+    ''' string.
     ''' </summary>
     Private Function GetAuthModeDisplayExpression_MideVan(ByVal objAuthSetting As CAuthSetting) As String
         Select Case objAuthSetting.SimpleAuthenticateMode_MideVan
@@ -187,17 +178,11 @@ Partial Public Class AuthRestoreConfirmPanel
                 Return CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
             Case CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                 Return CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
-            Case CAuthSetting.EAuthModeSimple_MideVan.User, _
-                 CAuthSetting.EAuthModeSimple_MideVan.UserPassword, _
-                 CAuthSetting.EAuthModeSimple_MideVan.ExPIN, _
-                 CAuthSetting.EAuthModeSimple_MideVan.ExPINPassword
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuth
                 Return CResource.GetResource("AuthModeSimple_UserAuth", "", "")
-            Case CAuthSetting.EAuthModeSimple_MideVan.UserTrackAccount, _
-                 CAuthSetting.EAuthModeSimple_MideVan.UserPasswordTrackAccount, _
-                 CAuthSetting.EAuthModeSimple_MideVan.ExPINTrackAccount, _
-                 CAuthSetting.EAuthModeSimple_MideVan.ExPINPasswordTrackAccount
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                 Return CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-            Case CAuthSetting.EAuthModeSimple_MideVan.Unknown
+            Case CAuthSetting.EAuthModeSimple_MideVan.ErrorMode
                 Return ""
             Case Else
                 Return ""

@@ -107,7 +107,7 @@ Public Class CWizardResource
             Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                 Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
 
-            Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DeviceAndExtServer
+            Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                 Return Library.CResource.GetResource("AuthModeSimple_DeviceAndExtServer", "", "")
 
             Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
@@ -125,9 +125,9 @@ Public Class CWizardResource
             Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                 Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrackAndServer", "", "")
 
-            ' NotAvailable and unknown modes both return an empty string. A mode added to the enum
+            ' ErrorMode and unknown modes both return an empty string. A mode added to the enum
             ' without a case here shows as blank on the result page.
-            Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.NotAvailable
+            Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ErrorMode
                 Return ""
 
             Case Else
@@ -152,11 +152,11 @@ Public Class CWizardResource
                 Return Library.CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
             Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                 Return Library.CResource.GetResource("AuthModeSimple_UserAuth", "", "")
-            Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndNullPassword
+            Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-            ' As in the MideVan version, NotAvailable and unknown values give an empty string rather
+            ' As in the MideVan version, ErrorMode and unknown values give an empty string rather
             ' than a resource text.
-            Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple.NotAvailable
+            Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
                 Return ""
             Case Else
                 Return ""

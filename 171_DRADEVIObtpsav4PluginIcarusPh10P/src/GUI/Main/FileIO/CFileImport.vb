@@ -218,16 +218,15 @@ Namespace GUI.Main.FileIO
                     End If
                 End If
                 ' 「ローカルデバイス認証」、「外部認証サーバ連携」を使う設定はインポートしない
-                If importData.DeviceDataB02.Authentication.AuthSetting.AuthenticateMode = v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthMode.ActiveDirectory _
-                              OrElse importData.DeviceDataB02.Authentication.AuthSetting.AuthMode.IsMiddleServerUse = True Then
+                If importData.DeviceDataB02.Authentication.AuthSetting.AuthMode.IsMiddleServerUse = True Then
                     isImport = False
                     Me.bOptionConflict = True
                 End If
                 ' This check and the one at the current device below cover both sides. Whenever
-                ' either side uses SimpleLDAP or SimpleAD, both must use the same simple mode, or
+                ' either side uses an external auth server, both must use the same mode, or
                 ' bAuthType is raised.
-                If ((importData.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SimpleLDAP) _
-                    OrElse (importData.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SimpleAD)) Then
+                If ((importData.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer) _
+                    OrElse (importData.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer)) Then
                     If importData.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> _CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan Then
                         isImport = False
                         Me.bAuthType = True
@@ -237,8 +236,8 @@ Namespace GUI.Main.FileIO
 
                 'BitBox II
                 'Inport時の認証方法を条件に追加 BitBoxⅡ外部認証が設定された場合、取込元のデータがBitBox い外部認証の実施機には取り込みNG
-                If ((_CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SimpleLDAP) _
-                    OrElse (_CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SimpleAD)) Then
+                If ((_CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer) _
+                    OrElse (_CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = v4.DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer)) Then
                     If importData.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> _CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan Then
                         isImport = False
                         Me.bAuthType = True
