@@ -221,18 +221,18 @@ Namespace GUI
             ' below. The tree then shows an empty label rather than failing.
             If objAuthenticationServerInfo.IsEntry() Then
                 Select Case objAuthenticationServerInfo.WhatIsMyServerType()
-                    Case Device.Common.CEnumDefine.AuthServerType.ActiveDirectoryAuth
+                    Case Device.Common.CEnumDefine.AuthServerType.ActiveDirectory
                         Return objAuthenticationServerInfo.ActiveDirectoryInfo.ActiveDirectoryDomain
 
                     ' LDAP has no domain, so its server address is shown in the same place.
-                    Case Device.Common.CEnumDefine.AuthServerType.LdapAuth
+                    Case Device.Common.CEnumDefine.AuthServerType.Ldap
                         Return objAuthenticationServerInfo.LdapServerInfo.ServerAddress
 
-                    Case Device.Common.CEnumDefine.AuthServerType.NtlmAuth
+                    Case Device.Common.CEnumDefine.AuthServerType.Ntlm
                         Return objAuthenticationServerInfo.NtlmInfo.NtlmDomain
 
                     ' Domain authentication shares NtlmInfo with NTLM, so both show NtlmDomain.
-                    Case Device.Common.CEnumDefine.AuthServerType.DomainAuth
+                    Case Device.Common.CEnumDefine.AuthServerType.Ntlmv2
                         Return objAuthenticationServerInfo.NtlmInfo.NtlmDomain
 
                     Case Else
@@ -263,19 +263,19 @@ Namespace GUI
             ' Gated on IsExist, not IsEntry as in GetDomainName and GetServerName.
             If objAuthenticationServerInfo.IsExist() Then
                 Select Case objAuthenticationServerInfo.WhatIsMyServerType()
-                    Case Device.Common.CEnumDefine.AuthServerType.ActiveDirectoryAuth
+                    Case Device.Common.CEnumDefine.AuthServerType.ActiveDirectory
                         ' myServerType is indexed by type in a fixed order: Active Directory 0,
                         ' LDAP 1, NTLM 2, Domain 3. It must hold at least four names in that
                         ' order.
                         Return myServerType(0)
 
-                    Case Device.Common.CEnumDefine.AuthServerType.LdapAuth
+                    Case Device.Common.CEnumDefine.AuthServerType.Ldap
                         Return myServerType(1)
 
-                    Case Device.Common.CEnumDefine.AuthServerType.NtlmAuth
+                    Case Device.Common.CEnumDefine.AuthServerType.Ntlm
                         Return myServerType(2)
 
-                    Case Device.Common.CEnumDefine.AuthServerType.DomainAuth
+                    Case Device.Common.CEnumDefine.AuthServerType.Ntlmv2
                         Return myServerType(3)
 
                     Case Else

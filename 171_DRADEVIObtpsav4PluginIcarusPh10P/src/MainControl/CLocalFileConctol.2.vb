@@ -2329,7 +2329,7 @@ Namespace MainControl
                     ' block and the Off reset of LoadingOption, or the reset would undo it. A
                     ' value with no Case here leaves every device option Off.
                     Select Case .PermanentSetting.AuthDeviceSetting.AuthDataType
-                        Case DataObjectV65.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                        Case DataObjectV65.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             ' 生体認証の場合の処理
                             With returnValue.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption
                                 .BiometricAuthenticationDevice = "On"
@@ -2346,7 +2346,7 @@ Namespace MainControl
 
                                 End Select
                             End With
-                        Case DataObjectV65.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardAuth, _
+                        Case DataObjectV65.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica, _
                             DataObjectV65.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaHitachi, _
                             DataObjectV65.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaType1Mode1, _
                             DataObjectV65.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaSharpe, _
@@ -2367,7 +2367,7 @@ Namespace MainControl
                                 End With
                             End With
 
-                        Case DataObjectV65.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Loadable
+                        Case DataObjectV65.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                             'ローダブルがFelicaPrivateである場合のEnableCardType 
                             With returnValue.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption
                                 ' Each loadable case below turns on both CardAuthenticationDevice
@@ -2382,7 +2382,7 @@ Namespace MainControl
                                 End With
                             End With
 
-                        Case DataObjectV65.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidFasc
+                        Case DataObjectV65.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
                             'ローダブルがHidである場合のEnableCardType
                             With returnValue.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption
                                 .CardAuthenticationDevice = "On"
@@ -2404,7 +2404,7 @@ Namespace MainControl
                                 End With
                             End With
 
-                        Case DataObjectV65.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidLegicPid
+                        Case DataObjectV65.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                             'ローダブルがLegicPidである場合のEnableCardType
                             With returnValue.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption
                                 .CardAuthenticationDevice = "On"

@@ -210,8 +210,8 @@ Namespace MainControl
                     ' neither UserCancel nor Success. An exception skips all of this and leaves
                     ' m_LoadResult as it was.
                     If Me.m_Reload = False Then
-                        If Me.m_LastError <> SdkLibV65.ComSequence.CSdkSequence.ESDKLIBERROR.UserCancel Then
-                            If Me.m_LastError <> SdkLibV65.ComSequence.CSdkSequence.ESDKLIBERROR.Success Then
+                        If Me.m_LastError <> SdkLibV65.ComSequence.CSdkSequence.ESDKLIBERROR.USER_CANCEL Then
+                            If Me.m_LastError <> SdkLibV65.ComSequence.CSdkSequence.ESDKLIBERROR.NO_ERROR Then
                                 Dim _MessageBox As New v4.Plugin.IcarusPh10Plugin.Library.CMessageBox(Me.m_IcarusPh10Plugin.MessageBoxTitle)
                                 ' The inspect-log-limit OpenAPI error has its own message. Every
                                 ' other failure shows the generic load error.
@@ -243,7 +243,7 @@ Namespace MainControl
             ' values.
             If Me.m_Device IsNot Nothing Then
                 Me.m_LoadResult = True
-                Me.m_LastError = SdkLibV65.ComSequence.CSdkSequence.ESDKLIBERROR.Success
+                Me.m_LastError = SdkLibV65.ComSequence.CSdkSequence.ESDKLIBERROR.NO_ERROR
             End If
 
         End Sub
@@ -299,7 +299,7 @@ Namespace MainControl
                 Call Me.ChgDecimalpoint(Me.m_Device)
 
                 Try
-                    Me.m_LastError = SdkLibV65.ComSequence.CSdkSequence.ESDKLIBERROR.Success
+                    Me.m_LastError = SdkLibV65.ComSequence.CSdkSequence.ESDKLIBERROR.NO_ERROR
                     ' Same flag pattern as loadMfpInfo: the first two are on only when not
                     ' reloading.
                     Dim _SdkSequence As New CDetailInfoLoadSequence(Me.m_LogFolderPath, Me.m_DataFolderPath, m_IcarusPh10Plugin.CryptoKey, Not Me.m_Reload, Not Me.m_Reload, Me.m_Reload)
@@ -355,7 +355,7 @@ Namespace MainControl
                 Me.m_LoadResult = True
                 ' Success is reported whenever the local file loaded, even if extraction failed
                 ' every time or the cleanup above threw.
-                Me.m_LastError = SdkLibV65.ComSequence.CSdkSequence.ESDKLIBERROR.Success
+                Me.m_LastError = SdkLibV65.ComSequence.CSdkSequence.ESDKLIBERROR.NO_ERROR
             Else
                 'Analyze-Log 2018.01.23 mod end
 

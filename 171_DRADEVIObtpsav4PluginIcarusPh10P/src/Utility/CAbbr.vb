@@ -484,8 +484,6 @@ Namespace Utility
                                 objGetAbbr = objClipAbbr.Copy
                             End If
 
-                        Case CEnumDefine.SendModeType.Box2Way
-
                         Case CEnumDefine.SendModeType.SipFax
                             'Sip Fax
                             If objParameterInfo.IsSupportSipFax(objMyDeviceInfo) Then
@@ -530,7 +528,7 @@ Namespace Utility
 
             ' Devices outside the JP market get kana search keys normalised only after filtering,
             ' so dropped entries are never converted.
-            If objMyDeviceInfo.WhatIsMyMarketArea <> CEnumDefine.MarketAreaType.JP Then
+            If objMyDeviceInfo.WhatIsMyMarketArea <> CEnumDefine.MarketAreaType.Japan Then
                 ConvertItemData(objPasteEnableData)
             End If
 
@@ -584,7 +582,7 @@ Namespace Utility
                     With objGroupAbbr
                         If .IsEntry Or .IsError Then
                             '送信モード変更と異なる場合は処理
-                            If (newMode <> CEnumDefine.SendGroupType.Other AndAlso .WhatIsMySendGroup <> newMode) Then
+                            If (newMode <> CEnumDefine.SendGroupType.DoNotCare AndAlso .WhatIsMySendGroup <> newMode) Then
 
                                 '該当する短縮NO番号のインデックス位置を検索
                                 deleteItem = -1
@@ -623,7 +621,7 @@ Namespace Utility
                         If .IsEntry Or .IsError Then
 
                             '送信モード変更と異なる短縮宛先のプログラムキーか検索
-                            If ((newMode <> CEnumDefine.SendGroupType.Other) AndAlso (.WhatIsMySendGroup <> newMode) AndAlso (.WhatIsMySendMode = CEnumDefine.SendModeType.Abbr)) Then
+                            If ((newMode <> CEnumDefine.SendGroupType.DoNotCare) AndAlso (.WhatIsMySendGroup <> newMode) AndAlso (.WhatIsMySendMode = CEnumDefine.SendModeType.Abbr)) Then
                                 If CType(.SendConfiguration.AddressInfo.AbbrNo, Integer) = CType(objEditAbbr.AbbrNo, Integer) Then
                                     'プログラムキーの削除処理を行う
                                     CProgramKey.DeleteProgramKey(objProgramKey)
@@ -647,30 +645,30 @@ Namespace Utility
         Private Shared Function GetSendGroupType(ByVal strSendMode As String) As CEnumDefine.SendGroupType
             ' SipFax, IPAddressFax and any string not listed leave the Select without a Return, so
             ' the function gives the zero value of SendGroupType. Email, Box, Ifax, Abbr,
-            ' GroupAbbr, UniversalSend, None and "" all map to Other.
+            ' GroupAbbr, UniversalSend, None and "" all map to DoNotCare.
             Select Case strSendMode
                 Case "Email"
-                    Return CEnumDefine.SendGroupType.Other
+                    Return CEnumDefine.SendGroupType.DoNotCare
                 Case "Ftp"
-                    Return CEnumDefine.SendGroupType.ScanFtpSmb
+                    Return CEnumDefine.SendGroupType.Scan
                 Case "Smb"
-                    Return CEnumDefine.SendGroupType.ScanFtpSmb
+                    Return CEnumDefine.SendGroupType.Scan
                 Case "Fax"
                     Return CEnumDefine.SendGroupType.Fax
                 Case "Box"
-                    Return CEnumDefine.SendGroupType.Other
+                    Return CEnumDefine.SendGroupType.DoNotCare
                 Case "Ifax"
-                    Return CEnumDefine.SendGroupType.Other
+                    Return CEnumDefine.SendGroupType.DoNotCare
                 Case "Abbr"
-                    Return CEnumDefine.SendGroupType.Other
+                    Return CEnumDefine.SendGroupType.DoNotCare
                 Case "GroupAbbr"
-                    Return CEnumDefine.SendGroupType.Other
+                    Return CEnumDefine.SendGroupType.DoNotCare
                 Case "UniversalSend"
-                    Return CEnumDefine.SendGroupType.Other
+                    Return CEnumDefine.SendGroupType.DoNotCare
                 Case "None"
-                    Return CEnumDefine.SendGroupType.Other
+                    Return CEnumDefine.SendGroupType.DoNotCare
                 Case ""
-                    Return CEnumDefine.SendGroupType.Other
+                    Return CEnumDefine.SendGroupType.DoNotCare
                 Case "SipFax"
                 Case "IPAddressFax"
             End Select

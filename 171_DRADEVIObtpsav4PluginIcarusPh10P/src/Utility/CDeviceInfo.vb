@@ -39,10 +39,10 @@ Namespace Utility
                 Dim enmMarketAreaType As DataObjectV65.Device.Common.CEnumDefine.MarketAreaType
                 enmMarketAreaType = objDeviceInfo.WhatIsMyMarketArea
 
-                ' Only the Common market area gets the nine kana rows ahead of the letter groups.
-                ' With blnAddNoSetting True, Common yields 1 + 9 + 9 = 19 items and any other area
+                ' Only the Japan market area gets the nine kana rows ahead of the letter groups.
+                ' With blnAddNoSetting True, Japan yields 1 + 9 + 9 = 19 items and any other area
                 ' 1 + 9 = 10.
-                If enmMarketAreaType = Device.Common.CEnumDefine.MarketAreaType.Common Then
+                If enmMarketAreaType = Device.Common.CEnumDefine.MarketAreaType.Japan Then
 
                     .Add(New CComboBoxListItem("Aa", CResource.GetResource("SearchKey_Aa", "", "")))
                     .Add(New CComboBoxListItem("Ka", CResource.GetResource("SearchKey_Ka", "", "")))

@@ -305,7 +305,7 @@ Namespace Utility
                         ' the group's new one. The numbers are compared with CInt, so leading
                         ' zeros do not matter.
                         If objProgramKey.WhatIsMySendGroup() <> objEditGroupAbbr.WhatIsMySendGroup() _
-                            AndAlso .WhatIsMySendMode() = CEnumDefineCommon.SendModeType.FaxPlusScan _
+                            AndAlso .WhatIsMySendMode() = CEnumDefineCommon.SendModeType.GroupAbbr _
                             AndAlso CInt(objProgramKey.SendConfiguration.AddressInfo.GroupAbbrNo) = CInt(objEditGroupAbbr.GroupAbbrNo) _
                             Then
                             CProgramKey.DeleteProgramKey(objProgramKey)

@@ -461,7 +461,7 @@ Namespace Utility
                 Case Common.CEnumDefine.SendGroupType.Fax
                     With objList
                         Select Case objProgramKey.WhatIsMySendMode
-                            Case Common.CEnumDefine.SendModeType.NetworkFax, Common.CEnumDefine.SendModeType.SipFax
+                            Case Common.CEnumDefine.SendModeType.IPAddressFax, Common.CEnumDefine.SendModeType.SipFax
                                 ' NetworkFax and SipFax offer a single format chosen by target
                                 ' model: Pdf for Color, Tiff for MonoChrome, and nothing for any
                                 ' other model.
@@ -1335,31 +1335,31 @@ Namespace Utility
                 .Add(New CComboBoxListItem("In5_1_2x8_1_2", CResource.GetResource("SizeCode_In5_1_2x8_1_2")))
                 .Add(New CComboBoxListItem("8K_3", CResource.GetResource("SizeCode_8K_3")))
                 .Add(New CComboBoxListItem("16K_3", CResource.GetResource("SizeCode_16K_3")))
-                ' At most one foolscap size is added, chosen by the device setting; NA adds none.
+                ' At most one foolscap size is added, chosen by the device setting; None adds none.
                 Select Case objDeviceInfo.WhatIsMyFoolsCap()
-                    Case Common.CEnumDefine.FoolsCapType.FoolscapOrG4
+                    Case Common.CEnumDefine.FoolsCapType.Fls1
                         .Add(New CComboBoxListItem("Fls1", CResource.GetResource("SizeCode_Fls1")))
-                    Case Common.CEnumDefine.FoolsCapType.FoolscapF4
+                    Case Common.CEnumDefine.FoolsCapType.Fls2
                         .Add(New CComboBoxListItem("Fls2", CResource.GetResource("SizeCode_Fls2")))
-                    Case Common.CEnumDefine.FoolsCapType.Fls_3
+                    Case Common.CEnumDefine.FoolsCapType.Fls3
                         .Add(New CComboBoxListItem("Fls3", CResource.GetResource("SizeCode_Fls3")))
-                    Case Common.CEnumDefine.FoolsCapType.Fls_4
+                    Case Common.CEnumDefine.FoolsCapType.Fls4
                         .Add(New CComboBoxListItem("Fls4", CResource.GetResource("SizeCode_Fls4")))
-                    Case Common.CEnumDefine.FoolsCapType.Fls_5
+                    Case Common.CEnumDefine.FoolsCapType.Fls5
                         .Add(New CComboBoxListItem("Fls5", CResource.GetResource("SizeCode_Fls5")))
-                    Case Common.CEnumDefine.FoolsCapType.Fls_6
+                    Case Common.CEnumDefine.FoolsCapType.Fls6
                         .Add(New CComboBoxListItem("Fls6", CResource.GetResource("SizeCode_Fls6")))
-                    Case Common.CEnumDefine.FoolsCapType.NA
+                    Case Common.CEnumDefine.FoolsCapType.None
                         'Do Nothing
                 End Select
-                ' Market-specific sizes are added only for Japan, USALetter and Europe; other
+                ' Market-specific sizes are added only for Japan, NorthAmerica and Europe; other
                 ' areas get the 14 base sizes only.
                 Select Case objDeviceInfo.WhatIsMyMarketArea()
                     Case Common.CEnumDefine.MarketAreaType.Japan
                         .Add(New CComboBoxListItem("JapanesePostCard", CResource.GetResource("SizeCode_JapanesePostCard")))
                         .Add(New CComboBoxListItem("PhotoE", CResource.GetResource("SizeCode_PhotoE")))
                         .Add(New CComboBoxListItem("PhotoL", CResource.GetResource("SizeCode_PhotoL")))
-                    Case Common.CEnumDefine.MarketAreaType.USALetter
+                    Case Common.CEnumDefine.MarketAreaType.NorthAmerica
                         .Add(New CComboBoxListItem("In4x6", CResource.GetResource("SizeCode_In4x6")))
                         .Add(New CComboBoxListItem("In3x5", CResource.GetResource("SizeCode_In3x5")))
                         .Add(New CComboBoxListItem("In225x325", CResource.GetResource("SizeCode_In225x325")))
@@ -1524,7 +1524,7 @@ Namespace Utility
                 .ScanConfiguration.OriginalErase.IsFrameErase = True
 
                 Select Case objProgramKey.WhatIsMySendMode
-                    Case Common.CEnumDefine.SendModeType.SipFax, Common.CEnumDefine.SendModeType.NetworkFax
+                    Case Common.CEnumDefine.SendModeType.SipFax, Common.CEnumDefine.SendModeType.IPAddressFax
                         Select Case objProgramKey.WhatIsMyTargetModel
                             Case Common.CEnumDefine.TargetModelType.Color
                                 .ScanConfiguration.FileFormat = "Pdf"
@@ -1603,7 +1603,7 @@ Namespace Utility
 
             With objList
                 Select Case objDeviceInfo.WhatIsMyMarketArea
-                    Case Common.CEnumDefine.MarketAreaType.USALetter
+                    Case Common.CEnumDefine.MarketAreaType.NorthAmerica
                         ' The US market shows Ledger, Legal and Letter captions but keeps the A3,
                         ' B4 and A4 codes, so the stored value does not depend on the market.
                         .Add(New CComboBoxListItem("A3", CResource.GetResource("Ifax_Paper_Ledger")))
@@ -1808,7 +1808,7 @@ Namespace Utility
                         If objParameterInfo.IsSupportSipFax(objMyDeviceInfo) Then
                             objProgramKey = objClipProgramKey.Copy
                         End If
-                    Case Common.CEnumDefine.SendModeType.NetworkFax
+                    Case Common.CEnumDefine.SendModeType.IPAddressFax
                         If objParameterInfo.IsSupportIPAddressFax(objMyDeviceInfo) Then
                             objProgramKey = objClipProgramKey.Copy
                         End If

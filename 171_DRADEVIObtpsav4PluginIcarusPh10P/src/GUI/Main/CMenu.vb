@@ -169,11 +169,9 @@ Namespace GUI.Main
                         .mnuEditSearch.Enabled = False
 
                     Case CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressRootType, _
-                         CIcarusPh10PluginTypes.FunctionTreeNodeType.BoxRootType, _
                          CIcarusPh10PluginTypes.FunctionTreeNodeType.AdminOnLineSupportType, _
                          CIcarusPh10PluginTypes.FunctionTreeNodeType.AdminScanType, _
                          CIcarusPh10PluginTypes.FunctionTreeNodeType.AdminFaxRootType, _
-                         CIcarusPh10PluginTypes.FunctionTreeNodeType.AdminFaxMultiLineType, _
                          CIcarusPh10PluginTypes.FunctionTreeNodeType.AdminSecurityRootType, _
                          CIcarusPh10PluginTypes.FunctionTreeNodeType.AdminPowerManageRootType, _
                          CIcarusPh10PluginTypes.FunctionTreeNodeType.AdminSleepSettingType, _
@@ -201,8 +199,7 @@ Namespace GUI.Main
                          CIcarusPh10PluginTypes.FunctionTreeNodeType.AdminEMailSmtpType, _
                          CIcarusPh10PluginTypes.FunctionTreeNodeType.AdminEMailPopType, _
                          CIcarusPh10PluginTypes.FunctionTreeNodeType.AdminTcpSocketType, _
-                         CIcarusPh10PluginTypes.FunctionTreeNodeType.AdminTimeCompensationType, _
-                         CIcarusPh10PluginTypes.FunctionTreeNodeType.AdminAll
+                         CIcarusPh10PluginTypes.FunctionTreeNodeType.AdminTimeCompensationType
 
                         '-------------------------------------------------------------
                         '   アドレス帳

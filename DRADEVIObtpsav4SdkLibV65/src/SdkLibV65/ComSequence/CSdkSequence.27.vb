@@ -507,6 +507,12 @@ Namespace SdkLibV65.ComSequence
             NOT_SUPPORT_DEVICE                          '70
             GET_UBIQUITOUSPRINTSETTING                  '71
             UNKNOWN
+            ''' <summary>The auth panel's errors, which 171's auth restore result page tells apart.</summary>
+            ERROR_AUTHPANEL_KEY_SCREENTYPE
+            ERROR_AUTHPANEL_SAVEDATA_STRUCTUREDUP
+            ERROR_AUTHPANEL_SAVEDATA_DBERROR
+            ERROR_AUTHPANEL_DB_CONNECT
+            ERROR_AUTHPANEL_REBOOT
         End Enum
 
 #Region "Network"

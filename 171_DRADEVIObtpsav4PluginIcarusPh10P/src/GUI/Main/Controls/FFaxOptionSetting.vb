@@ -4,7 +4,7 @@ Namespace GUI.Main.Controls
 Public Class FFaxOptionSetting
     Private myParameterInfo As CParameterInfo
     Private mySendMode As SendModeType = SendModeType.FAX
-    Private myDeviceType As TargetModelType = TargetModelType.Monoto
+    Private myDeviceType As TargetModelType = TargetModelType.Monochrome
 
     ''' <summary>
     ''' コンストラクタ
@@ -120,14 +120,14 @@ Public Class FFaxOptionSetting
         If Me.rdoFax_Acs.Checked Then
             Me.mySendMode = SendModeType.FAX
         Else
-            Me.mySendMode = SendModeType.SIP_FAX
+            Me.mySendMode = SendModeType.SipFax
         End If
 
         If Me.rdoDeviceTypeColor_Acs.Checked Then
             Me.myDeviceType = TargetModelType.Color
         Else
             '２値or多値
-            Me.myDeviceType = TargetModelType.Monoto
+            Me.myDeviceType = TargetModelType.Monochrome
         End If
 
     End Sub

@@ -92,12 +92,12 @@ Namespace GUI.Main.FileIO
 
             ' 「Abbr系」→「送信方法がボックス保存だったら保存先をクリア」、「Smb Modeの場合パスワードをクリア」
             For Each wAbbr In LocalfileDevice.DeviceData.Address.AbbrCollection
-                If wAbbr.WhatIsMySendMode() = v4.DataObjectV65.Device.Common.CEnumDefine.SendModeType.TYPE_BOX Then    '送信方法がボックス保存の場合
+                If wAbbr.WhatIsMySendMode() = v4.DataObjectV65.Device.Common.CEnumDefine.SendModeType.Box Then    '送信方法がボックス保存の場合
                     ' Entries that save to a box get a fresh, empty box destination, so no box
                     ' from the file carries over.
                     wAbbr.SendConfiguration.AddressInfo.BoxMode = New v4.DataObjectV65.Device.Address.Parameter.CBoxMode()  ' 保存先をクリア
                     wAbbr.SendConfiguration.AddressInfo.BoxMode.BoxID = ""
-                ElseIf wAbbr.WhatIsMySendMode() = v4.DataObjectV65.Device.Common.CEnumDefine.SendModeType.TYPE_SMB Then  'Smb Modeの場合
+                ElseIf wAbbr.WhatIsMySendMode() = v4.DataObjectV65.Device.Common.CEnumDefine.SendModeType.Smb Then  'Smb Modeの場合
                     ' SMB user name and password are cleared only while PKI mode runs; otherwise
                     ' they are imported as saved.
                     If _PKIModeRuning Then  'PKIモード中ならパスワード・ユーザ名のクリア
@@ -109,10 +109,10 @@ Namespace GUI.Main.FileIO
 
             ' 「ProgramKey系」→「送信方法がボックス保存だったら保存先をクリア」、「Smb Modeの場合パスワードをクリア」
             For Each wProgramKey In LocalfileDevice.DeviceData.Address.ProgramKeyCollection
-                If wProgramKey.WhatIsMySendMode() = v4.DataObjectV65.Device.Common.CEnumDefine.SendModeType.TYPE_BOX Then    '送信方法がボックス保存の場合
+                If wProgramKey.WhatIsMySendMode() = v4.DataObjectV65.Device.Common.CEnumDefine.SendModeType.Box Then    '送信方法がボックス保存の場合
                     wProgramKey.SendConfiguration.AddressInfo.BoxMode = New v4.DataObjectV65.Device.Address.Parameter.CBoxMode()  ' 保存先をクリア
                     wProgramKey.SendConfiguration.AddressInfo.BoxMode.BoxID = ""
-                ElseIf wProgramKey.WhatIsMySendMode() = v4.DataObjectV65.Device.Common.CEnumDefine.SendModeType.TYPE_SMB Then  'Smb Modeの場合
+                ElseIf wProgramKey.WhatIsMySendMode() = v4.DataObjectV65.Device.Common.CEnumDefine.SendModeType.Smb Then  'Smb Modeの場合
                     If _PKIModeRuning Then  'PKIモード中ならパスワード・ユーザ名のクリア
                         wProgramKey.SendConfiguration.AddressInfo.SmbMode.User = String.Empty
                         wProgramKey.SendConfiguration.AddressInfo.SmbMode.Password = String.Empty

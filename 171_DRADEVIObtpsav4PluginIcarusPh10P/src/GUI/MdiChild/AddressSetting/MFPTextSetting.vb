@@ -246,13 +246,13 @@ Public Class MfpTextSetting
         Dim intCount As Integer
         Dim intSubItemCount As Integer
 
-        With Me(GetObjectIndex(objListViewItem))
+        With Me.GetObject(GetObjectIndex(objListViewItem))
 
             With objListViewItem
-                .ImageIndex = Me.GetImageIndex(Me(GetObjectIndex(objListViewItem)))
+                .ImageIndex = Me.GetImageIndex(Me.GetObject(GetObjectIndex(objListViewItem)))
 
                 With .SubItems
-                    .Item(0).Text = Me.GetItemData(Me(Me.GetObjectIndex(objListViewItem)), 0)
+                    .Item(0).Text = Me.GetItemData(Me.GetObject(Me.GetObjectIndex(objListViewItem)), 0)
 
                     ' This counter must follow the same visibility order that DispListView used. A
                     ' change in visibility needs a full DispListView, not this in-place update.
@@ -261,7 +261,7 @@ Public Class MfpTextSetting
                         If m_ParameterInfo.ContentListColumn.Item(intCount).ColumnVisible Then
                             intSubItemCount += 1
                             .Item(intSubItemCount).Text _
-                            = Me.GetItemData(Me(Me.GetObjectIndex(objListViewItem)), m_ParameterInfo.ContentListColumn(intCount).ItemNo)
+                            = Me.GetItemData(Me.GetObject(Me.GetObjectIndex(objListViewItem)), m_ParameterInfo.ContentListColumn(intCount).ItemNo)
                         End If
                     Next
                 End With
@@ -330,7 +330,7 @@ Public Class MfpTextSetting
             Return Nothing
         End If
 
-        Return Me(intIndex)
+        Return Me.GetObject(intIndex)
 
     End Function
 
@@ -777,7 +777,7 @@ Public Class MfpTextSetting
 
         For intCount As Integer = 0 To Me.lstTitle.SelectedItems.Count - 1
 
-            If Me(Me.lstTitle.SelectedItems.Item(intCount).Index).IsEntry Then
+            If Me.GetObject(Me.lstTitle.SelectedItems.Item(intCount).Index).IsEntry Then
 
                 Return True
 

@@ -249,7 +249,7 @@ Namespace GUI.MdiChild.AddressSetting
             Dim intIndex As Integer
             Dim intColumnIndex As Integer
 
-            Dim objPageName As CProgramPageName = Me(GetObjectIndex(objListViewItem))
+            Dim objPageName As CProgramPageName = Me.GetObject(GetObjectIndex(objListViewItem))
             With objListViewItem
                 .ImageIndex = GetImageIndex(objPageName)
                 With .SubItems
@@ -308,7 +308,7 @@ Namespace GUI.MdiChild.AddressSetting
             If intObjectIndex < 0 Then
                 Return Nothing
             Else
-                Return Me(intObjectIndex)
+                Return Me.GetObject(intObjectIndex)
             End If
         End Function
 
@@ -530,7 +530,7 @@ Namespace GUI.MdiChild.AddressSetting
                 .OriginalPageName = m_DeviceInfo.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList.Copy
                 If (.ShowDialog = DialogResult.OK) Then
 
-                    With Me(intSelectedObjectIndex)
+                    With Me.GetObject(intSelectedObjectIndex)
                         ' The flag is based on the original entry's flag, not the current one. So
                         ' undoing a rename also undoes an earlier delete or other pending state.
                         intEditFlag = Me.GetOriginalInfo(intSelectedObjectIndex).EditFlag
@@ -574,7 +574,7 @@ Namespace GUI.MdiChild.AddressSetting
 
             For i As Integer = 0 To lstTitle.SelectedItems.Count - 1
 
-                If Me(lstTitle.SelectedItems(i).Index).IsEntry Then
+                If Me.GetObject(lstTitle.SelectedItems(i).Index).IsEntry Then
 
                     Return True
                 End If

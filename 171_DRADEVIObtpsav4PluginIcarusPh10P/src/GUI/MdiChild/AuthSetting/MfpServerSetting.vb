@@ -267,7 +267,7 @@ Public Class MfpServerSetting
     ' 機能説明:
     ' 
     Public Sub DispListViewItem(ByVal objListViewItem As ListViewItem)
-        Dim objAuthenticationServerInfo As CAuthenticationServerInfo = Me(GetObjectIndex(objListViewItem))
+        Dim objAuthenticationServerInfo As CAuthenticationServerInfo = Me.GetObject(GetObjectIndex(objListViewItem))
 
         With objListViewItem
             .ImageIndex = UCtlIconListAuth.GetImageIndex(objAuthenticationServerInfo)
@@ -335,7 +335,7 @@ Public Class MfpServerSetting
         If objectIndex < 0 Then
             Return Nothing
         Else
-            Return Me(objectIndex)
+            Return Me.GetObject(objectIndex)
         End If
     End Function
 

@@ -1194,7 +1194,7 @@ Namespace GUI.MdiChild.AuthSetting
 
             Else
 
-                Return Me(intObjectIndex)
+                Return Me.GetObject(intObjectIndex)
 
             End If
 
@@ -1317,7 +1317,7 @@ Namespace GUI.MdiChild.AuthSetting
 
             For Each itm As ListViewItem In Me.lstUser.SelectedItems
                 Dim selObj As CUserInfo
-                selObj = Me(GetObjectIndex(itm))
+                selObj = Me.GetObject(GetObjectIndex(itm))
                 Select Case selObj.EditFlag
                     Case CEnumDefine.EEditFlag.OnError
                         Return True
@@ -1631,7 +1631,7 @@ Namespace GUI.MdiChild.AuthSetting
                                 ' while rows are in collection order.
                                 For i = 0 To lstUser.Items.Count - 1
                                     '１行分のデータの更新処理
-                                    myResultCounterLimitSetting.UpdateCounterClearSettingUser(Me(i))
+                                    myResultCounterLimitSetting.UpdateCounterClearSettingUser(Me.GetObject(i))
                                     '表示の更新
                                     DispListViewItem(lstUser.Items(i))
                                 Next
@@ -1703,7 +1703,7 @@ Namespace GUI.MdiChild.AuthSetting
                             Case GUI.Setting.Authentication.CResultCounterLimitSetting.TargetType.AllItem
 
                                 For i = 0 To lstUser.Items.Count - 1
-                                    myResultCounterLimitSetting.UpdateLimitSettingUser(Me(i), m_DeviceInfo.DeviceData.Authentication.AuthSetting.UserAndTrack)
+                                    myResultCounterLimitSetting.UpdateLimitSettingUser(Me.GetObject(i), m_DeviceInfo.DeviceData.Authentication.AuthSetting.UserAndTrack)
                                     '1 Item分のWindows登録
                                     DispListViewItem(lstUser.Items(i))
                                 Next
@@ -1755,7 +1755,7 @@ Namespace GUI.MdiChild.AuthSetting
 
                     For i = 0 To lstUser.Items.Count - 1
 
-                        With Me(i).AuthUserSetting
+                        With Me.GetObject(i).AuthUserSetting
 
                             If .TotalPrint.IsLimitOn Then
                                 intTotalLimitOnCount = intTotalLimitOnCount + 1

@@ -83,12 +83,12 @@ Public Class MfpBoxList
         ' Six sort modes by column position: position 1 is compared as numbers and every other
         ' position as text.
         ReDim myColumnModes(5)
-        myColumnModes(0) = CListViewComparer.EComparerMode.eText
-        myColumnModes(1) = CListViewComparer.EComparerMode.eNumeric
-        myColumnModes(2) = CListViewComparer.EComparerMode.eText
-        myColumnModes(3) = CListViewComparer.EComparerMode.eText
-        myColumnModes(4) = CListViewComparer.EComparerMode.eText
-        myColumnModes(5) = CListViewComparer.EComparerMode.eText
+        myColumnModes(0) = CListViewComparer.EComparerMode.[String]
+        myColumnModes(1) = CListViewComparer.EComparerMode.[Integer]
+        myColumnModes(2) = CListViewComparer.EComparerMode.[String]
+        myColumnModes(3) = CListViewComparer.EComparerMode.[String]
+        myColumnModes(4) = CListViewComparer.EComparerMode.[String]
+        myColumnModes(5) = CListViewComparer.EComparerMode.[String]
 
     End Sub
 

@@ -167,7 +167,7 @@ Public Class MfpCounterInfo
 		  CResource.GetResource("Message_Counter_TotalCounter.PaperSizeA3", "", ""))
 		itm.SubItems.Add( _
 		  TotalCounterInfoList.GetByType( _
-		  CTotalCounterInfoList.ETotalCounterType2.A3).ToString())
+		  CTotalCounterInfoList.ETotalCounterType2.PaperSizeA3).ToString())
 		'用紙サイズ(A4)
 		itm = lstCounter.Items.Add("")
 		itm.SubItems.Add(CResource.GetResource("", "", ""))
@@ -175,7 +175,7 @@ Public Class MfpCounterInfo
 		  CResource.GetResource("Message_Counter_TotalCounter.PaperSizeA4", "", ""))
 		itm.SubItems.Add( _
 		  TotalCounterInfoList.GetByType( _
-		  CTotalCounterInfoList.ETotalCounterType2.A4).ToString())
+		  CTotalCounterInfoList.ETotalCounterType2.PaperSizeA4).ToString())
 		'用紙サイズ(B4)
 		itm = lstCounter.Items.Add("")
 		itm.SubItems.Add(CResource.GetResource("", "", ""))
@@ -183,7 +183,7 @@ Public Class MfpCounterInfo
 		  CResource.GetResource("Message_Counter_TotalCounter.PaperSizeB4", "", ""))
 		itm.SubItems.Add( _
 		  TotalCounterInfoList.GetByType( _
-		  CTotalCounterInfoList.ETotalCounterType2.B4).ToString())
+		  CTotalCounterInfoList.ETotalCounterType2.PaperSizeB4).ToString())
 		'用紙サイズ(B5)
 		itm = lstCounter.Items.Add("")
 		itm.SubItems.Add(CResource.GetResource("", "", ""))
@@ -191,7 +191,7 @@ Public Class MfpCounterInfo
 		  CResource.GetResource("Message_Counter_TotalCounter.PaperSizeB5", "", ""))
 		itm.SubItems.Add( _
 		  TotalCounterInfoList.GetByType( _
-		  CTotalCounterInfoList.ETotalCounterType2.B5).ToString())
+		  CTotalCounterInfoList.ETotalCounterType2.PaperSizeB5).ToString())
 		'用紙サイズ(Statement)
 		itm = lstCounter.Items.Add("")
 		itm.SubItems.Add(CResource.GetResource("", "", ""))
@@ -246,7 +246,7 @@ Public Class MfpCounterInfo
 		itm.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter.PaperType", "", ""))
 		itm.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter.PaperTypeNormal", "", ""))
 		itm.SubItems.Add(TotalCounterInfoList.GetByType( _
-		  CTotalCounterInfoList.ETotalCounterType2.PaperTypeNomal).ToString())
+		  CTotalCounterInfoList.ETotalCounterType2.PaperTypeNormal).ToString())
 		'用紙の種類字(周両面不可紙)
 		itm = lstCounter.Items.Add("")
 		itm.SubItems.Add(CResource.GetResource("", "", ""))
@@ -270,19 +270,19 @@ Public Class MfpCounterInfo
 		itm.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter.Nin1", "", ""))
 		itm.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter.Nin12in1", "", ""))
 		itm.SubItems.Add(TotalCounterInfoList.GetByType( _
-		  CTotalCounterInfoList.ETotalCounterType2.TwoInOne).ToString())
+		  CTotalCounterInfoList.ETotalCounterType2.Nin12in1).ToString())
 		'[N in 1]4 in 1 ﾒｰﾀ
 		itm = lstCounter.Items.Add("")
 		itm.SubItems.Add(CResource.GetResource("", "", ""))
 		itm.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter.Nin14in1", "", ""))
 		itm.SubItems.Add(TotalCounterInfoList.GetByType( _
-		  CTotalCounterInfoList.ETotalCounterType2.FourInOne).ToString())
+		  CTotalCounterInfoList.ETotalCounterType2.Nin14in1).ToString())
 		'[N in 1]その他 ﾒｰﾀ
 		itm = lstCounter.Items.Add("")
 		itm.SubItems.Add(CResource.GetResource("", "", ""))
 		itm.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter.Nin1Other", "", ""))
 		itm.SubItems.Add(TotalCounterInfoList.GetByType( _
-		  CTotalCounterInfoList.ETotalCounterType2.NInOneOther).ToString())
+		  CTotalCounterInfoList.ETotalCounterType2.Nin1Other).ToString())
 
 		Dim nCnt As Integer
 
@@ -306,17 +306,17 @@ Public Class MfpCounterInfo
 				strItemName_TotalCounter_Total = ""
 				''''************************************暫定対応***********************************
 				If blnIsMonoMachine Then
-					' On a mono machine, Total and TotalLarge use the shared keys
+					' On a mono machine, BwTotal and BwLarge use the shared keys
 					' Message_Counter_TotalCounter_Total and _TotalLarge. Every other member, and
 					' every member on a colour machine, uses the section prefix plus the enum
-					' member name. For example, Total on a colour machine looks up
-					' "Message_Counter_CopyCounter.Total".
-					If ((eTotalCounterType = CCopyCounterInfoList.ETotalCopyCounterType.Total) OrElse _
-						(eTotalCounterType = CCopyCounterInfoList.ETotalCopyCounterType.TotalLarge)) Then
+					' member name. For example, BwTotal on a colour machine looks up
+					' "Message_Counter_CopyCounter.BwTotal".
+					If ((eTotalCounterType = CCopyCounterInfoList.ETotalCopyCounterType.BwTotal) OrElse _
+						(eTotalCounterType = CCopyCounterInfoList.ETotalCopyCounterType.BwLarge)) Then
 						'トータルの場合
-						If (eTotalCounterType = CCopyCounterInfoList.ETotalCopyCounterType.Total) Then
+						If (eTotalCounterType = CCopyCounterInfoList.ETotalCopyCounterType.BwTotal) Then
 							itm.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_Total", "", ""))
-						ElseIf (eTotalCounterType = CCopyCounterInfoList.ETotalCopyCounterType.TotalLarge) Then
+						ElseIf (eTotalCounterType = CCopyCounterInfoList.ETotalCopyCounterType.BwLarge) Then
 							itm.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_TotalLarge", "", ""))
 						End If
 					Else
@@ -351,12 +351,12 @@ Public Class MfpCounterInfo
 				strItemName_TotalCounter_Total = ""
 				''''************************************暫定対応***********************************
 				If blnIsMonoMachine Then
-					If ((eTotalCounterType = CPrintCounterInfoList.ETotalPrintCounterType.Total) OrElse _
-						(eTotalCounterType = CPrintCounterInfoList.ETotalPrintCounterType.TotalLarge)) Then
+					If ((eTotalCounterType = CPrintCounterInfoList.ETotalPrintCounterType.BwTotal) OrElse _
+						(eTotalCounterType = CPrintCounterInfoList.ETotalPrintCounterType.BwLarge)) Then
 						'トータルの場合
-						If (eTotalCounterType = CPrintCounterInfoList.ETotalPrintCounterType.Total) Then
+						If (eTotalCounterType = CPrintCounterInfoList.ETotalPrintCounterType.BwTotal) Then
 							itm.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_Total", "", ""))
-						ElseIf (eTotalCounterType = CPrintCounterInfoList.ETotalPrintCounterType.TotalLarge) Then
+						ElseIf (eTotalCounterType = CPrintCounterInfoList.ETotalPrintCounterType.BwLarge) Then
 							itm.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_TotalLarge", "", ""))
 						End If
 					Else
@@ -387,12 +387,12 @@ Public Class MfpCounterInfo
 				strItemName_TotalCounter_Total = ""
 				''''************************************暫定対応***********************************
 				If blnIsMonoMachine Then
-					If ((eTotalCounterType = CScanFaxCounterInfoList.ETotalScanFaxCounterType.Total) OrElse _
-						(eTotalCounterType = CScanFaxCounterInfoList.ETotalScanFaxCounterType.TotalLarge)) Then
+					If ((eTotalCounterType = CScanFaxCounterInfoList.ETotalScanFaxCounterType.DocumentReadTotal) OrElse _
+						(eTotalCounterType = CScanFaxCounterInfoList.ETotalScanFaxCounterType.DocumentReadLarge)) Then
 						'トータルの場合
-						If (eTotalCounterType = CScanFaxCounterInfoList.ETotalScanFaxCounterType.Total) Then
+						If (eTotalCounterType = CScanFaxCounterInfoList.ETotalScanFaxCounterType.DocumentReadTotal) Then
 							itm.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_Total", "", ""))
-						ElseIf (eTotalCounterType = CScanFaxCounterInfoList.ETotalScanFaxCounterType.TotalLarge) Then
+						ElseIf (eTotalCounterType = CScanFaxCounterInfoList.ETotalScanFaxCounterType.DocumentReadLarge) Then
 							itm.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_TotalLarge", "", ""))
 						End If
 					Else
@@ -427,19 +427,19 @@ Public Class MfpCounterInfo
 		itm.SubItems.Add(strItemName_BlackColorCounter_Total)
 		itm.SubItems.Add(strItemName_TotalCounter_OtherName)
 		itm.SubItems.Add(BlackPaperSheetInfoList.GetByType( _
-		  CPaperSheetInfoList.EPaperSheetType.Total).ToString())
+		  CPaperSheetInfoList.EPaperSheetType.PrintPageTotal).ToString())
 		'２色ＦＣ
 		If blnIsMonoMachine = False Then
 			itm = lstCounter.Items.Add("")
 			itm.SubItems.Add(strItemName_FullColorCounter_Total)
 			itm.SubItems.Add(strItemName_TotalCounter_OtherName)
 			itm.SubItems.Add(FullColorPaperSheetInfoList.GetByType( _
-			  CPaperSheetInfoList.EPaperSheetType.Total).ToString())
+			  CPaperSheetInfoList.EPaperSheetType.PrintPageTotal).ToString())
 			itm = lstCounter.Items.Add("")
 			itm.SubItems.Add(strItemName_DoubleColorCounter_Total)
 			itm.SubItems.Add(strItemName_TotalCounter_OtherName)
 			itm.SubItems.Add(DoubleColorPaperSheetInfoList.GetByType( _
-			  CPaperSheetInfoList.EPaperSheetType.Total).ToString())
+			  CPaperSheetInfoList.EPaperSheetType.PrintPageTotal).ToString())
 		End If
 		Dim arrPaperSheetType() As CPaperSheetInfoList.EPaperSheetType
 		Dim nIndex As Integer
@@ -450,7 +450,7 @@ Public Class MfpCounterInfo
 		  CPaperSheetInfoList.EPaperSheetType())
 		' The loop starts at 1, so the member that Enum.GetValues puts first (the array is ordered
 		' by underlying value) is never listed here. Renumbering or reordering EPaperSheetType
-		' changes which member is skipped. The total row above asks for EPaperSheetType.Total by
+		' changes which member is skipped. The total row above asks for EPaperSheetType.PrintPageTotal by
 		' name.
 		For nIndex = 1 To arrPaperSheetType.Length - 1
 			Dim eTotalCounterType As CPaperSheetInfoList.EPaperSheetType = arrPaperSheetType(nIndex)

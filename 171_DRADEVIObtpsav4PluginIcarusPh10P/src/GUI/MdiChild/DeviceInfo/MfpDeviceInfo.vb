@@ -74,21 +74,21 @@ Partial Public Class MfpDeviceInfo
 
         Select Case currentStatus
 
-            Case EDevicePrinterStatus.Idle
+            Case EDevicePrinterStatus.Ready
                 Return 0
-            Case EDevicePrinterStatus.Offline
+            Case EDevicePrinterStatus.NotReady
                 Return 0
-            Case EDevicePrinterStatus.ServiceCall
+            Case EDevicePrinterStatus.Fatal
                 Return 2
-            Case EDevicePrinterStatus.ErrorDown
+            Case EDevicePrinterStatus.Error1
                 Return 2
-            Case EDevicePrinterStatus.NeedAttention
+            Case EDevicePrinterStatus.Attention
                 Return 2
-            Case EDevicePrinterStatus.OutsideErrorDown
+            Case EDevicePrinterStatus.Error2
                 Return 0
-            Case EDevicePrinterStatus.NeedPreventiveMaintenance
+            Case EDevicePrinterStatus.Caution
                 Return 1
-            Case EDevicePrinterStatus.IOError
+            Case EDevicePrinterStatus.Unknown
                 Return 0
             Case Else
                 Return 0
@@ -104,21 +104,21 @@ Partial Public Class MfpDeviceInfo
 
         Select Case currentStatus
 
-            Case EDeviceScannerStatus.Idle
+            Case EDeviceScannerStatus.Ready
                 Return 0
-            Case EDeviceScannerStatus.Offline
+            Case EDeviceScannerStatus.NotReady
                 Return 0
-            Case EDeviceScannerStatus.ServiceCall
+            Case EDeviceScannerStatus.Fatal
                 Return 2
-            Case EDeviceScannerStatus.ErrorDown
+            Case EDeviceScannerStatus.Error1
                 Return 2
-            Case EDeviceScannerStatus.NeedAttention
+            Case EDeviceScannerStatus.Attention
                 Return 2
-            Case EDeviceScannerStatus.OutsideErrorDown
+            Case EDeviceScannerStatus.Error2
                 Return 0
-            Case EDeviceScannerStatus.NeedPreventiveMaintenance
+            Case EDeviceScannerStatus.Caution
                 Return 1
-            Case EDeviceScannerStatus.IOError
+            Case EDeviceScannerStatus.Unknown
                 Return 0
             Case Else
                 Return 0

@@ -114,20 +114,20 @@ Public Class UCtlIconListAddress
                             intRet = IMAGE_INDEX_Ifax
                         Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.EMAIL
                             intRet = IMAGE_INDEX_Email
-                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.FACSIMILE
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.Fax
                             intRet = IMAGE_INDEX_Fax
                         Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.BOX
                             intRet = IMAGE_INDEX_Box
-                        ' Sub-address and PIN entries have no icon of their own and show as empty.
-                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.SUBCODE
+                        ' Entries whose send mode is None or not registered have no icon of their own and show as empty.
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.None
                             intRet = IMAGE_INDEX_NO_ENTRY
-                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.PIN_NUMBER
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.NotRegistered
                             intRet = IMAGE_INDEX_NO_ENTRY
-                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.ABBR_SIP_FACSIMILE
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.SipFax
                             intRet = IMAGE_INDEX_AbbrSipFax '短縮Sipファクス
-                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.ABBR_IP_ADDRESS_FACSIMILE
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.IPAddressFax
                             intRet = IMAGE_INDEX_AbbrIPAddressFax '短縮IPアドレスファクス
-                        ' For address entries, PROGRAMME and GROUP fall here and get the empty
+                        ' For address entries, Abbr and GroupAbbr fall here and get the empty
                         ' icon. Only program keys map them.
                         Case Else
                             intRet = IMAGE_INDEX_NO_ENTRY
@@ -200,23 +200,23 @@ Public Class UCtlIconListAddress
                             intRet = IMAGE_INDEX_Ifax
                         Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.EMAIL
                             intRet = IMAGE_INDEX_Email
-                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.FACSIMILE
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.Fax
                             intRet = IMAGE_INDEX_Fax
                         Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.BOX
                             intRet = IMAGE_INDEX_Box
-                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.SUBCODE
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.None
                             intRet = IMAGE_INDEX_NO_ENTRY
-                        ' Unlike address entries, a PIN entry on a program key shows the program
+                        ' Unlike address entries, an unregistered send mode on a program key shows the program
                         ' not-registered icon (16), not the plain empty one (0).
-                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.PIN_NUMBER
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.NotRegistered
                             intRet = IMAGE_INDEX_ProgramNO_ENTRY 'プログラム未登録
-                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.PROGRAMME
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.Abbr
                             intRet = IMAGE_INDEX_ProgramAbbr
-                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.GROUP
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.GroupAbbr
                             intRet = IMAGE_INDEX_ProgramGroup
-                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.ABBR_SIP_FACSIMILE
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.SipFax
                             intRet = IMAGE_INDEX_ProgramSipFax 'プログラムSipファクス
-                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.ABBR_IP_ADDRESS_FACSIMILE
+                        Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.IPAddressFax
                             intRet = IMAGE_INDEX_ProgramIPAddressFax 'プログラムIPアドレスファクス
                         ' Unlisted send modes, including enum values added later, show the empty
                         ' icon instead of failing.

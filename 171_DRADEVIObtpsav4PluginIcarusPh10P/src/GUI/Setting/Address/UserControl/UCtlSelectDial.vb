@@ -180,10 +180,10 @@ Partial Public Class UCtlSelectDial
 			Select Case (objAbbr.WhatIsMySendMode())
 				' These send modes are listed whenever the entry is registered, whatever the
 				' device supports.
-				Case CEnumDefine.SendModeType.SMBFolder, CEnumDefine.SendModeType.FTP, _
-					 CEnumDefine.SendModeType.LanFax, CEnumDefine.SendModeType.SuperG3Fax, _
-					 CEnumDefine.SendModeType.NetFax_Fax, CEnumDefine.SendModeType.NetFax_Folder, _
-					 CEnumDefine.SendModeType.Box, CEnumDefine.SendModeType.URLFile
+				Case CEnumDefine.SendModeType.Smb, _
+				     CEnumDefine.SendModeType.FTP, _
+				     CEnumDefine.SendModeType.Fax, _
+				     CEnumDefine.SendModeType.Box
 					Return True
 
 				Case CEnumDefine.SendModeType.IPAddressFax

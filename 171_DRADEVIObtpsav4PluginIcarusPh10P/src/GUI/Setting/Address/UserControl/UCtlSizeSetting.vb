@@ -100,7 +100,7 @@ Public Class UCtlSizeSetting
                     mostFit_X = intMicroMeter
                 End If
                 Library.CFormUtility.ToInch(mostFit_X, numInch)
-            Case CEnumDefine.UnitType.Fraction
+            Case CEnumDefine.UnitType.InchFraction
                 Library.CFormUtility.ToInchFraction(intMicroMeter, numInchFractionUp, numInchFractionDown)
             Case Else
         End Select
@@ -124,7 +124,7 @@ Public Class UCtlSizeSetting
                 intMicroMeter = Library.CFormUtility.FromMilliMeter(numMetric)
             Case CEnumDefine.UnitType.Inch
                 intMicroMeter = Library.CFormUtility.FromInch(numInch)
-            Case CEnumDefine.UnitType.Fraction
+            Case CEnumDefine.UnitType.InchFraction
                 ' Fraction input is read against the sixteenth and millimetre limits set in
                 ' InitControl, so InitControl must run before GetGUI.
                 intMicroMeter = Library.CFormUtility.FromInchFraction(numInchFractionUp, numInchFractionDown, myMaxInchFractionUp, myMaxInchFractionDown, myMinInchFractionUp, myMinInchFractionDown, myMaxMilli, myMinMilli)
@@ -172,7 +172,7 @@ Public Class UCtlSizeSetting
 
                 Return myValueText
 
-            Case CEnumDefine.UnitType.Fraction
+            Case CEnumDefine.UnitType.InchFraction
 
                 ' With no sixteenths only the whole inches and myUnit are shown, e.g. up 2, down 0
                 ' gives myItemName + ":2" + myUnit.
@@ -212,7 +212,7 @@ Public Class UCtlSizeSetting
             Case CEnumDefine.NumericType.Tray
 
                 Select Case enmUnitType
-                    Case CEnumDefine.UnitType.Fraction
+                    Case CEnumDefine.UnitType.InchFraction
                         ' 50.8 mm is 2 in. The tray maximum below is set only for the two feed
                         ' dimensions.
                         myMinMilli = 50.8
@@ -246,7 +246,7 @@ Public Class UCtlSizeSetting
                         myMaxMilli = 50.8
                         myMinMilli = 0.025
 
-                    Case CEnumDefine.UnitType.Fraction
+                    Case CEnumDefine.UnitType.InchFraction
                         myMaxMilli = 50.8
                         ' 1.587 mm is just under 1/16 in (1.5875 mm), the smallest step the
                         ' fraction view shows.
@@ -259,7 +259,7 @@ Public Class UCtlSizeSetting
                         myMinMilli = 0.1
                     Case CEnumDefine.UnitType.Inch
                         myMinMilli = 0.025
-                    Case CEnumDefine.UnitType.Fraction
+                    Case CEnumDefine.UnitType.InchFraction
                         '0.0625インチ
                         myMinMilli = 1.587
                 End Select
@@ -274,7 +274,7 @@ Public Class UCtlSizeSetting
                         ' so the inch maximum is not cut further.
                         myMaxMilli = 49.9872
                         myMinMilli = 0.025
-                    Case CEnumDefine.UnitType.Fraction
+                    Case CEnumDefine.UnitType.InchFraction
                         myMaxMilli = 49.9872
                         myMinMilli = 1.587
                 End Select
@@ -364,7 +364,7 @@ Public Class UCtlSizeSetting
                 numInchFractionUp.Visible = False
                 numInchFractionDown.Visible = False
 
-            Case CEnumDefine.UnitType.Fraction
+            Case CEnumDefine.UnitType.InchFraction
 
                 lblUnit.Text = Library.CResource.GetResource("Unit_SizeSetting_InchFraction", "", "")
 
@@ -396,7 +396,7 @@ Public Class UCtlSizeSetting
                     strAreaText &= " " & String.Format(strAreaFormat, _
                         CStr(myMinInch), CStr(myMaxInch))
 
-                Case CEnumDefine.UnitType.Fraction
+                Case CEnumDefine.UnitType.InchFraction
                     strMin = ""
                     ' Zero parts are left out, so 2 in reads "2 " and a zero limit reads as an
                     ' empty string; sixteenths are not reduced, e.g. "1 8/16".

@@ -219,6 +219,28 @@ Namespace GUI.Setting.Authentication.Parameter
             End Set
         End Property
 
+        '
+        ' The fields V6.5's user adds: account stop, the admin and box-admin empowerment, the copy
+        ' and scan custom patterns, the auth device, mobile print, USB read, the synchronised track
+        ' (on/off), the manual address input and the three-way function limits (a value each).
+        Public Property AccountStopSetting() As New CCheckBox
+        Public Property EmpowermentAuthorityAdminSetting() As New CCheckBox
+        Public Property EmpowermentAuthorityBoxAdminSetting() As New CCheckBox
+        Public Property CopyCustomPatternEnable() As New CCheckBox
+        Public Property ScanCustomPatternEnable() As New CCheckBox
+        Public Property EnableAuthDevice() As New CCheckBox
+        Public Property EnableMobilePrint() As New CCheckBox
+        Public Property EnableUsbRead() As New CCheckBox
+        Public Property SynchronizedTrackEnable() As New CCheckBox
+        Public Property AddressManualInputEnabled() As New CComboBox
+        Public Property CopyCustomPattern() As New CComboBox
+        Public Property ScanCustomPattern() As New CComboBox
+        Public Property CopyEnabledCheck2() As New CComboBox
+        Public Property ScanEnabledCheck2() As New CComboBox
+        Public Property FaxEnabledCheck2() As New CComboBox
+        Public Property PrintEnabledCheck2() As New CComboBox
+        Public Property PrintSendEnabledCheck2() As New CComboBox
+
     End Class
 
 End Namespace

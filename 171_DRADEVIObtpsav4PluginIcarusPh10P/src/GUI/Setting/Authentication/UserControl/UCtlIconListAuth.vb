@@ -113,7 +113,7 @@ Public Class UCtlIconListAuth
                     Select Case .WhatIsMyServerType()
                         Case DataObjectV65.Device.Common.CEnumDefine.AuthServerType.ActiveDirectory
                             intRet = IMAGE_INDEX_ActiveDirectory
-                        Case DataObjectV65.Device.Common.CEnumDefine.AuthServerType.NTLMv1
+                        Case DataObjectV65.Device.Common.CEnumDefine.AuthServerType.Ntlm
                             intRet = IMAGE_INDEX_NTLMv1
                         Case DataObjectV65.Device.Common.CEnumDefine.AuthServerType.NTLMv2
                             intRet = IMAGE_INDEX_NTLMv2

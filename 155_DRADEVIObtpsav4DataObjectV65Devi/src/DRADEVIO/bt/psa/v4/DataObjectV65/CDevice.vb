@@ -229,6 +229,14 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV65
             P1_Performance_With_Hdd = 4
             Complete = 5
             Undetermine = 6
+            ''' <summary>
+            ''' The models plug-in 171's program keys tell apart (their file types and the fax
+            ''' setting). GetMyModelType gives none of them, so a V6.5 device is never one of them.
+            ''' </summary>
+            PO_B = 7
+            PO_C = 8
+            BizHubPro = 9
+            PORO = 10
         End Enum
 
 #Region "Public Function"
