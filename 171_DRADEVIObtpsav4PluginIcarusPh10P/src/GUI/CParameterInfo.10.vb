@@ -454,10 +454,8 @@ Partial Public Class CParameterInfo
                         .GetDataCount()
                     End With
                 Case TreeItem_ProgramKeySetting
-                    With CType(Me.myAbstractMfpView(intFunctionItem), GUI.MdiChild.AddressSetting.MfpProgramKeySetting)
-                        .ReDispListView()
-                        .GetDataCount()
-                    End With
+                    CallByName(Me.myAbstractMfpView(intFunctionItem), "ReDispListView", CallType.Method)
+                    CallByName(Me.myAbstractMfpView(intFunctionItem), "GetDataCount", CallType.Method)
                 ' The user view only needs DispListView; the count is not refreshed for this slot.
                 Case 6
                     With CType(Me.myAbstractMfpView(intFunctionItem), GUI.MdiChild.AuthSetting.MfpUserSetting)
@@ -560,15 +558,15 @@ Partial Public Class CParameterInfo
     ''' </summary>
     Public Sub UpDateIpfilteringTree(ByVal objDeviceAdminSetting As DataObjectV65.Device.CDeviceAdminSetting)
 
-        Dim objMfpAdmissionSetting As GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpAdmissionSetting = CType(Me.myAbstractMfpView(TreeItem_IpFilterAdmission), GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpAdmissionSetting)
-        objMfpAdmissionSetting.ResetObjectToGUI(objDeviceAdminSetting)
-        objMfpAdmissionSetting.ReviewSubItem()
+        Dim objMfpAdmissionSetting As Object = Me.myAbstractMfpView(TreeItem_IpFilterAdmission)
+        CallByName(objMfpAdmissionSetting, "ResetObjectToGUI", CallType.Method, objDeviceAdminSetting)
+        CallByName(objMfpAdmissionSetting, "ReviewSubItem", CallType.Method)
         ' This only clears the local variable; the view stays in myAbstractMfpView.
         objMfpAdmissionSetting = Nothing
 
-        Dim objMfpRejectionSetting As GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpRejectionSetting = CType(Me.myAbstractMfpView(TreeItem_IpFilterRejection), GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpRejectionSetting)
-        objMfpRejectionSetting.ResetObjectToGUI(objDeviceAdminSetting)
-        objMfpRejectionSetting.ReviewSubItem()
+        Dim objMfpRejectionSetting As Object = Me.myAbstractMfpView(TreeItem_IpFilterRejection)
+        CallByName(objMfpRejectionSetting, "ResetObjectToGUI", CallType.Method, objDeviceAdminSetting)
+        CallByName(objMfpRejectionSetting, "ReviewSubItem", CallType.Method)
         objMfpRejectionSetting = Nothing
 
     End Sub

@@ -79,16 +79,16 @@ Namespace GUI
             ' must already exist, or calling through the Nothing reference throws
             ' NullReferenceException. Admission and rejection are both reloaded from the same
             ' settings object.
-            Dim baseForm As DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpIPv6AdmissionSetting = CType( _
-                myAbstractMfpView(TreeItem_Ipv6FilterAdmission), DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpIPv6AdmissionSetting)
-            baseForm.ResetObjectToGUI(objDeviceAdminSetting)
-            baseForm.ReviewSubItem()
+            ' MfpIPv6AdmissionSetting is not in this part: its view never exists, and it is reached by name.
+            Dim baseForm As Object = myAbstractMfpView(TreeItem_Ipv6FilterAdmission)
+            CallByName(baseForm, "ResetObjectToGUI", CallType.Method, objDeviceAdminSetting)
+            CallByName(baseForm, "ReviewSubItem", CallType.Method)
             baseForm = Nothing
 
-            Dim baseForm2 As DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpIPv6RejectionSetting = CType( _
-                myAbstractMfpView(TreeItem_Ipv6FilterRejection), DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpIPv6RejectionSetting)
-            baseForm2.ResetObjectToGUI(objDeviceAdminSetting)
-            baseForm2.ReviewSubItem()
+            ' MfpIPv6RejectionSetting is not in this part: its view never exists, and it is reached by name.
+            Dim baseForm2 As Object = myAbstractMfpView(TreeItem_Ipv6FilterRejection)
+            CallByName(baseForm2, "ResetObjectToGUI", CallType.Method, objDeviceAdminSetting)
+            CallByName(baseForm2, "ReviewSubItem", CallType.Method)
             baseForm2 = Nothing
 
         End Sub
@@ -105,9 +105,9 @@ Namespace GUI
 
             ' A view that has not been created yet is skipped, so calling this early does no harm.
             If myAbstractMfpView(TreeItem_DistributedScan) IsNot Nothing Then
-                Dim baseForm As DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.MdiChild.AdminSetting.Network.MfpDistributedScanSetting = CType( _
-                    myAbstractMfpView(TreeItem_DistributedScan), DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.MdiChild.AdminSetting.Network.MfpDistributedScanSetting)
-                baseForm.SetControlEnable()
+                ' MfpDistributedScanSetting is not in this part: its view never exists, and it is reached by name.
+                Dim baseForm As Object = myAbstractMfpView(TreeItem_DistributedScan)
+                CallByName(baseForm, "SetControlEnable", CallType.Method)
                 baseForm = Nothing
             Else
             End If
@@ -123,9 +123,9 @@ Namespace GUI
                ByVal objDeviceAdminSetting As DRADEVIO.bt.psa.v4.DataObjectV65.Device.CDeviceAdminSetting)
 
             If myAbstractMfpView(TreeItem_DpwsExtension) IsNot Nothing Then
-                Dim baseForm As DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.MdiChild.AdminSetting.Network.MfpDpwsExtensionSetting = CType( _
-                    myAbstractMfpView(TreeItem_DpwsExtension), DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.MdiChild.AdminSetting.Network.MfpDpwsExtensionSetting)
-                baseForm.SetControlEnable()
+                ' MfpDpwsExtensionSetting is not in this part: its view never exists, and it is reached by name.
+                Dim baseForm As Object = myAbstractMfpView(TreeItem_DpwsExtension)
+                CallByName(baseForm, "SetControlEnable", CallType.Method)
                 baseForm = Nothing
             End If
         End Sub
@@ -147,9 +147,9 @@ Namespace GUI
             ' state it had.
             If myAbstractMfpView(TreeItem_AuthLdapServerSetting) IsNot Nothing Then
                 'IsEntry把握のための描画処理呼び出し
-                Dim baseForm As DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.MdiChild.AuthSetting.MfpAuthLdapServerSetting = CType( _
-                    myAbstractMfpView(TreeItem_AuthLdapServerSetting), DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.MdiChild.AuthSetting.MfpAuthLdapServerSetting)
-                baseForm.Refresh2Temp()
+                ' MfpAuthLdapServerSetting is not in this part: its view never exists, and it is reached by name.
+                Dim baseForm As Object = myAbstractMfpView(TreeItem_AuthLdapServerSetting)
+                CallByName(baseForm, "Refresh2Temp", CallType.Method)
                 baseForm = Nothing
             End If
         End Sub
@@ -163,9 +163,9 @@ Namespace GUI
             ' Same guard as UpDateAuthLdapServerSettingTree, so enabling is skipped until the view
             ' exists.
             If myAbstractMfpView(TreeItem_AuthLdapServerSetting) IsNot Nothing Then
-                Dim baseForm As DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.MdiChild.AuthSetting.MfpAuthLdapServerSetting = CType( _
-                    myAbstractMfpView(TreeItem_AuthLdapServerSetting), DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.MdiChild.AuthSetting.MfpAuthLdapServerSetting)
-                baseForm.SetEnabled()
+                ' MfpAuthLdapServerSetting is not in this part: its view never exists, and it is reached by name.
+                Dim baseForm As Object = myAbstractMfpView(TreeItem_AuthLdapServerSetting)
+                CallByName(baseForm, "SetEnabled", CallType.Method)
                 baseForm = Nothing
             End If
         End Sub
@@ -183,9 +183,9 @@ Namespace GUI
             ' The Print authentication view is refreshed only when it exists.
             If myAbstractMfpView(TreeItem_PrintEasyAuthentication) IsNot Nothing Then
 
-                Dim baseForm As DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.MdiChild.AuthSetting.MfpPrintEasyAuthentication = CType( _
-                    myAbstractMfpView(TreeItem_PrintEasyAuthentication), DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.MdiChild.AuthSetting.MfpPrintEasyAuthentication)
-                baseForm.Refresh2Temp()
+                ' MfpPrintEasyAuthentication is not in this part: its view never exists, and it is reached by name.
+                Dim baseForm As Object = myAbstractMfpView(TreeItem_PrintEasyAuthentication)
+                CallByName(baseForm, "Refresh2Temp", CallType.Method)
                 baseForm = Nothing
             Else
             End If
@@ -198,9 +198,9 @@ Namespace GUI
         '**************************************************
         Public Sub SetEnabledPrintEasyAuthentication()
             If myAbstractMfpView(TreeItem_PrintEasyAuthentication) IsNot Nothing Then
-                Dim baseForm As DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.MdiChild.AuthSetting.MfpPrintEasyAuthentication = CType( _
-                    myAbstractMfpView(TreeItem_PrintEasyAuthentication), DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.MdiChild.AuthSetting.MfpPrintEasyAuthentication)
-                baseForm.SetEnabled()
+                ' MfpPrintEasyAuthentication is not in this part: its view never exists, and it is reached by name.
+                Dim baseForm As Object = myAbstractMfpView(TreeItem_PrintEasyAuthentication)
+                CallByName(baseForm, "SetEnabled", CallType.Method)
                 baseForm = Nothing
             End If
         End Sub

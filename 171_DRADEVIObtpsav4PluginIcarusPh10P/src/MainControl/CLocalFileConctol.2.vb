@@ -2346,11 +2346,7 @@ Namespace MainControl
 
                                 End Select
                             End With
-                        Case DataObjectV65.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica, _
-                            DataObjectV65.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaHitachi, _
-                            DataObjectV65.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaType1Mode1, _
-                            DataObjectV65.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaSharpe, _
-                            DataObjectV65.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaNec
+                        Case DataObjectV65.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
 
                             ' カード認証の場合の処理
                             With returnValue.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption

@@ -488,7 +488,7 @@ Partial Public Class CLocalFileConctol
         '-------------------------------------------------------
 
         'ファイルに保存
-        Dim commonBackupData As BackupV65.CCommonBackupContainer = BackupV65.CBackupDataFactory.CreateBackupContainer(CConvertUtil.ConvertDeviceManagementInfo(_DeviceManagementInfo), device)
+        Dim commonBackupData As BackupV65.CCommonBackupContainer = BackupV65.CBackupDataFactory.CreateBackupContainer(SdkLibV65.ComSequence.CConvertUtil.ConvertDeviceManagementInfo(_DeviceManagementInfo), device)
         ' No separator is inserted, so _DataFolderPath must end with one; "Data\" and "a.dat" give
         ' "Data\a.dat".
         Dim filePath As String = String.Concat(_DataFolderPath, _DeviceManagementInfo.LocalFileName)

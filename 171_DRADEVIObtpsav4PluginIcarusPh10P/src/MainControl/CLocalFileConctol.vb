@@ -19,7 +19,7 @@ Partial Public Class CLocalFileConctol
 
             Dim deviceData As CDevice = createNewDeviceData(_DeviceManagementInfo, helpFolderPath)
 
-            FileContainer = CBackupDataFactory.CreateBackupContainer(CConvertUtil.ConvertDeviceManagementInfo(_DeviceManagementInfo), _
+            FileContainer = CBackupDataFactory.CreateBackupContainer(SdkLibV65.ComSequence.CConvertUtil.ConvertDeviceManagementInfo(_DeviceManagementInfo), _
                                                                      deviceData)
             Return CBackupDataFactory.SaveWithCryptoTo(FileContainer, saveFileName, saveCryptoKey)
 

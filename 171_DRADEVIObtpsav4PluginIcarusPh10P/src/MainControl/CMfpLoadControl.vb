@@ -235,6 +235,21 @@ Namespace MainControl
 
         End Sub
 
+        ''' <summary>
+        ''' Loads the device, or its local file under local file management (which reports its progress
+        ''' as done at once); True when the data was read.
+        ''' </summary>
+        Private Function executeLoad() As Boolean
+            If m_DeviceManagementInfo.IsLocalFileManagement Then
+                loadLocalMfpInfoV4()
+                AddHandler OnNextLocal, AddressOf m_Parent.OnNextProgress
+                RaiseEvent OnNextLocal(100)
+            Else
+                loadMfpInfo()
+            End If
+            Return m_LoadResult
+        End Function
+
         Private Sub loadLocalMfpInfo()
 
             Me.m_Device = CLocalFileConctol.LoadLocalFile(Me.m_DataFolderPath, Me.m_DeviceManagementInfo, m_IcarusPh10Plugin.CryptoKey)

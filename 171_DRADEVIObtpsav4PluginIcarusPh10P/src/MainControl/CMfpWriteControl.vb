@@ -67,6 +67,21 @@ Partial Public Class CMfpWriteControl
     End Function
 
 
+    ''' <summary>
+    ''' Writes to the device, or to its local file under local file management (which reports its
+    ''' progress as done at once); True when the write went through.
+    ''' </summary>
+    Private Function executeWrite() As Boolean
+        If m_DeviceManagementInfo.IsLocalFileManagement Then
+            writeMfpToFile()
+            AddHandler OnNextLocal, AddressOf m_Parent.OnNextProgress
+            RaiseEvent OnNextLocal(100)
+        Else
+            writeMfpInfo()
+        End If
+        Return m_LoadResult
+    End Function
+
     Private Sub writeMfpToFile()
         ' m_Device is replaced by what is read back from the file even when the write result is
         ' False.

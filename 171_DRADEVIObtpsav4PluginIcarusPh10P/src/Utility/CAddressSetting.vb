@@ -23,7 +23,7 @@ Namespace Utility
         Private Shared Sub AllClearAbbr(ByVal objAbbrCollection As CAbbrCollection, ByVal objAbbrOriginalCollection As CAbbrCollection)
 
             Dim index As Integer = 0
-            For Each objAbbr As CAbbr In objAbbrCollection
+            For Each objAbbr As DataObjectV65.Device.Address.CAbbr In objAbbrCollection
 
                 ' Items that are neither in error nor an entry are left as they are, with their
                 ' edit flag unchanged.
@@ -65,7 +65,7 @@ Namespace Utility
         Private Shared Sub AllClearGroupAbbr(ByVal objGroupAbbrCollection As CGroupAbbrCollection, ByVal objGroupAbbrOriginalCollection As CGroupAbbrCollection)
 
             Dim index As Integer = 0
-            For Each objGroupAbbr As CGroupAbbr In objGroupAbbrCollection
+            For Each objGroupAbbr As DataObjectV65.Device.Address.CGroupAbbr In objGroupAbbrCollection
 
                 With objGroupAbbr
                     If .IsError() Then
@@ -98,7 +98,7 @@ Namespace Utility
         Private Shared Sub AllClearProgramKey(ByVal objProgramKeyCollection As CProgramKeyCollection, ByVal objProgramKeyOriginalCollection As CProgramKeyCollection)
 
             Dim index As Integer = 0
-            For Each objProgramKey As CProgramKey In objProgramKeyCollection
+            For Each objProgramKey As DataObjectV65.Device.Address.CProgramKey In objProgramKeyCollection
 
                 With objProgramKey
                     If .IsError Then

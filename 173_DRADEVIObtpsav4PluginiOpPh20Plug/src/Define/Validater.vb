@@ -61,6 +61,11 @@ Namespace Define
             Return Execute(objTarget)
         End Function
 
+        ''' <summary>Checks one object that is read together with its parent setting, as Execute does.</summary>
+        Public Shared Function Executes(ByVal objTarget As Object, ByVal objParent As Object) As Boolean
+            Return Execute(objParent, objTarget)
+        End Function
+
         ''' <summary>Checks every object of a list; True when all pass.</summary>
         Public Shared Function Executes(ByVal objTargets As IEnumerable) As Boolean
             For Each objTarget As Object In objTargets

@@ -197,11 +197,9 @@ Namespace GUI.Main
                      CIcarusPh10PluginTypes.FunctionTreeNodeType.DeviceCounterType, _
                      CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthAccountType, _
                      CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthUserType, _
-                     CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthModeServerType, _
                      CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressRootType, _
                      CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, _
                      CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressGroupType, _
-                     CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressProgramType, _
                      CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressTextType, _
                      CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressPageName, _
                      CIcarusPh10PluginTypes.FunctionTreeNodeType.BoxList
@@ -222,16 +220,12 @@ Namespace GUI.Main
                     Return New MdiChild.AuthSetting.MfpTrackSetting(info, device, m_ParameterInfo)
                 Case CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthUserType
                     Return New MdiChild.AuthSetting.MfpUserSetting(info, device, m_ParameterInfo)
-                Case CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthModeServerType
-                    Return New MdiChild.AuthSetting.MfpServerSetting(info, device, m_ParameterInfo)
                 Case CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressRootType
                     Return New MdiChild.AddressSetting.MfpAddressInfo(info, device, m_ParameterInfo)
                 Case CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType
                     Return New MdiChild.AddressSetting.MfpAbbrSetting(info, device, m_ParameterInfo)
                 Case CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressGroupType
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
-                Case CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressProgramType
-                    Return New MdiChild.AddressSetting.MfpProgramKeySetting(info, device, m_ParameterInfo)
                 Case CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressTextType
                     Return New MdiChild.AddressSetting.MFPTextSetting(info, device, m_ParameterInfo)
                 Case CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressPageName
@@ -280,6 +274,25 @@ Namespace GUI.Main
         Private Function ActiveView() As AbstractMfpView
             If m_ParameterInfo Is Nothing OrElse tvwFunction.SelectedNode Is Nothing Then Return Nothing
             Return m_Views(Array.IndexOf(m_ParameterInfo.FunctionValueArray, tvwFunction.SelectedNode.Tag))
+        End Function
+
+        ''' <summary>The tree shows the auth LDAP server node (CParameterInfo checks its settings only then).</summary>
+        Public ReadOnly Property ExistsAuthLdapSetingNode() As Boolean
+            Get
+                Return HasNode(CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthLdapServerSetting)
+            End Get
+        End Property
+
+        ''' <summary>The tree shows the PrintEasy authentication node.</summary>
+        Public ReadOnly Property ExsitPrintEasySettingNode() As Boolean
+            Get
+                Return HasNode(CIcarusPh10PluginTypes.FunctionTreeNodeType.PrintEasyAuthentication)
+            End Get
+        End Property
+
+        Private Function HasNode(ByVal nodeType As CIcarusPh10PluginTypes.FunctionTreeNodeType) As Boolean
+            Dim index As Integer = Array.IndexOf(m_ParameterInfo.FunctionValueArray, nodeType)
+            Return index >= 0 AndAlso m_ParameterInfo.FunctionNodeArray(index) IsNot Nothing
         End Function
 
         ''' <summary>

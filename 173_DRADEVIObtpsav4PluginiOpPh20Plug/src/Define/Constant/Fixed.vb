@@ -1026,7 +1026,7 @@ Namespace Define.Constant
             AuthMode_ServerSetting_FunctionLimit_EnableScanToUsb ' #2524 Ver.22.02
             '#3111　Ver.32 E N D
             TrackMode_TrackType 'Ver.33 #2876
-            ' The print-easy authentication switch, which plug-in 174's security check names.
+            ' The print-easy authentication switch, which plug-ins 174's and 171's security checks name.
             AuthMode_PrintEasyAuthenticationEnable
         End Enum
 

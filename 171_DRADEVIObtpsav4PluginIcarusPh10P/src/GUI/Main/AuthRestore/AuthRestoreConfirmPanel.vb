@@ -163,6 +163,28 @@ Partial Public Class AuthRestoreConfirmPanel
         Return True
     End Function
 
+    ''' <summary>
+    ''' Lists what is restored: the auth mode, and the number of users and tracks when the mode
+    ''' holds them.
+    ''' </summary>
+    Private Sub setListView()
+        Dim objAuthentication As DataObjectV65.Device.CAuthentication = Me.m_AuthRestoreSetting.Device.DeviceData.Authentication
+        Dim intMax, intEntry, intEmpty, intError As Integer
+
+        Me.lstRestoreData.Columns.Add("", 220)
+        Me.lstRestoreData.Columns.Add("", 320)
+        Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("ListColumn_AuthModeSetting", "", ""), CWizardResource.GetAuthModeDisplayExpression(objAuthentication.AuthSetting)}))
+        If Me.IsAuthSettingNone(objAuthentication.AuthSetting) Then Return
+        If Me.DoUserSetting(objAuthentication.AuthSetting) Then
+            Utility.CUser.DataCount(objAuthentication, intMax, intEntry, intEmpty, intError)
+            Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("GUI.Main.AuthRestore.UserCount", "", ""), intEntry.ToString()}))
+        End If
+        If Me.DoTrackSetting(objAuthentication.AuthSetting) Then
+            Utility.CTrack.DataCount(objAuthentication, intMax, intEntry, intEmpty, intError)
+            Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("GUI.Main.AuthRestore.TrackCount", "", ""), intEntry.ToString()}))
+        End If
+    End Sub
+
     Private Sub SetAuthenticateMode()
     End Sub
 

@@ -398,6 +398,16 @@ Public Class MfpTextSetting
     ''' <history>
     ''' 2010/05/29　新規作成
     ''' </history>
+    ''' <summary>
+    ''' Draws each row's state again (its edit state and the default mark), after the default text
+    ''' changed.
+    ''' </summary>
+    Private Sub setListViewItemStatus()
+        For Each objListViewItem As ListViewItem In Me.lstTitle.Items
+            Me.DispListViewItem(objListViewItem)
+        Next
+    End Sub
+
     Public Sub SetButtonsEnabled()
 
         ' With no selection, every action is off. With one selection, Edit is on, Default is on

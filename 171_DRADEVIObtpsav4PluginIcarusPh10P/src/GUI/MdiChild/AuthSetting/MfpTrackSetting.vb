@@ -134,9 +134,9 @@ Public Class MfpTrackSetting
                 Case 14 '一般利用停止
 
                     If .TrackSetting.AccountStop = "On" Then
-                        Return m_ParameterInfo.AccountNonStop(v4.DataObjectV65.Common.eCommon_SettingStatus.On)
+                        Return m_ParameterInfo.AccountNonStop("On")
                     Else
-                        Return m_ParameterInfo.AccountNonStop(v4.DataObjectV65.Common.eCommon_SettingStatus.Off)
+                        Return m_ParameterInfo.AccountNonStop("Off")
                     End If
 
                 Case 12 '所有B0X数

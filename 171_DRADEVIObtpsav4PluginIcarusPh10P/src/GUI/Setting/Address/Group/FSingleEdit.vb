@@ -14,6 +14,10 @@ Namespace GUI.Setting.Address.Group
         Friend btnCancel_Acs As New Button With {.Name = "btnCancel_Acs", .Left = 276, .Top = 84, .Width = 88, .DialogResult = DialogResult.Cancel}
         Private myEditGroupAbbr As DataObjectV65.Device.Address.CGroupAbbr
 
+        ''' <summary>The speed dials the group may hold, and the group as the device holds it.</summary>
+        Public Property AbbrCollection() As DataObjectV65.Device.Address.CAbbrCollection
+        Public Property OriginalGroupAbbr() As DataObjectV65.Device.Address.CGroupAbbr
+
         Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV65.CDevice)
             Me.Name = "FSingleEdit"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog

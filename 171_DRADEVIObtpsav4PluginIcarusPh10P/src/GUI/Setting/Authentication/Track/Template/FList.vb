@@ -13,6 +13,7 @@ Namespace GUI.Setting.Authentication.Track.Template
         Friend WithEvents btnOK_Acs As New Button With {.Name = "btnOK_Acs", .Left = 180, .Top = 222, .Width = 88}
         Friend btnCancel_Acs As New Button With {.Name = "btnCancel_Acs", .Left = 276, .Top = 222, .Width = 88, .DialogResult = DialogResult.Cancel}
         Private myTemplates As CTrackSettingTemplateCollection
+        Private myTemplatesV50 As CTrackSettingTemplateCollectionV50
 
         Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV65.CDevice, ByVal _VisibleCancelButton As Boolean)
             Me.Name = "FList"
@@ -25,11 +26,19 @@ Namespace GUI.Setting.Authentication.Track.Template
             CFormUtility.SetControlStyle(Me, ToolTip1)
             lstTemplate.Columns.Add(CResource.GetResource("ListColumn_TemplateName", "", ""), 330)
             myTemplates = _ParameterInfo.FDeviceView.GetTemplate().TrackTemplateList
+            myTemplatesV50 = _ParameterInfo.FDeviceView.GetTemplate().TrackTemplateListV50
             For Each objTemplate As CTrackSettingTemplate In myTemplates
                 lstTemplate.Items.Add(objTemplate.TemplateName)
             Next
             If lstTemplate.Items.Count > 0 Then lstTemplate.Items(Math.Max(0, myTemplates.DefaultIndex)).Selected = True
         End Sub
+
+        ''' <summary>The template selected when OK was pressed, in the V50 form (the templates' V50 list keeps the same order).</summary>
+        Public ReadOnly Property SelectedTemplateV50() As CTrackSettingTemplateV50
+            Get
+                Return myTemplatesV50(lstTemplate.SelectedIndices(0))
+            End Get
+        End Property
 
         ''' <summary>The template selected when OK was pressed.</summary>
         Public ReadOnly Property SelectedTemplate() As CTrackSettingTemplate

@@ -1,0 +1,32 @@
+Namespace Define
+    ''' <summary>
+    ''' The definitions this plug-in's text and page-name editors read besides those of 173's
+    ''' Validater (compiled here): like those, they hold no rule until the device's schemas are read.
+    ''' </summary>
+    Partial Public Class Validater
+        Public Shared ReadOnly Property DefDevicePermanentSetting_Scan() As New Objects.DevicePermanentSetting.CScan
+        Public Shared ReadOnly Property DefAddress_PageName() As New Objects.Address.CPageName
+    End Class
+End Namespace
+
+Namespace Define.Objects.DevicePermanentSetting
+    ''' <summary>The definitions of the scan settings' mail texts.</summary>
+    Public Class CScan
+        Public Property ContentInfoList() As New CContentInfoList
+    End Class
+
+    Public Class CContentInfoList
+        Public Property ContentInfo() As New CContentInfo
+    End Class
+
+    Public Class CContentInfo
+        Public Property Content() As New CDefineItem
+    End Class
+End Namespace
+
+Namespace Define.Objects.Address
+    ''' <summary>The definition of a program-key page name.</summary>
+    Public Class CPageName
+        Public Property Name() As New CDefineItem
+    End Class
+End Namespace
