@@ -69,7 +69,8 @@ Namespace Utility
 
             ' Xmlのデシリアライズを行う
             Dim xs As XmlSerializer
-            xs = New XmlSerializer(GetType(DataObjectV65.Device.UserAuth.Parameter.CTrackSetting))
+            ' The message's element is Track, the name V6.5's CTrackSetting does not give itself.
+            xs = New XmlSerializer(GetType(DataObjectV65.Device.UserAuth.Parameter.CTrackSetting), New XmlRootAttribute("Track") With {.Namespace = ""})
             ' As in SetUserInfo, invalid XML throws; False is returned only for a null result.
             Dim obj As Object = xs.Deserialize(New IO.StringReader(xmlMessage))
             If obj IsNot Nothing Then

@@ -28,7 +28,33 @@ Public Class CConfirmAdminSequence
         m_ExecuteResult = ConfirmAdmin(m_DeviceManagementInfo)
         RaiseEvent TakEnd()
     End Sub
+    ''' <summary>
+    ''' Connects with the administrator password and logs in as the administrator (as SdkLibV40's
+    ''' sequence does; 073's, which this class comes from, holds no body); the session is logged
+    ''' out again. False with LastErrorInfo CONNECT or LOGIN when the device refuses.
+    ''' </summary>
     Public Function ConfirmAdmin(ByVal m_DeviceManagementInfo As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo) As Boolean
+        MyBase.m_LastError = ESDKLIBERROR.NO_ERROR
+        Try
+            If Not MyBase.Connect(m_DeviceManagementInfo) Then
+                MyBase.m_LastError = ESDKLIBERROR.CONNECT
+                Return False
+            End If
+            If Not MyBase.Login() Then
+                MyBase.m_LastError = ESDKLIBERROR.LOGIN
+                Return False
+            End If
+            Return True
+        Catch ex As Exception
+            MyBase.m_LastError = ESDKLIBERROR.UNKNOWN
+            Return False
+        Finally
+            Try
+                If Not String.IsNullOrEmpty(MyBase.m_AuthKey) Then MyBase.Logout()
+                MyBase.myLogger.Close()
+            Catch ex As Exception
+            End Try
+        End Try
     End Function
 
     Public Property Device() As v4.DataObjectV65.CDevice Implements IComExecutable.Device

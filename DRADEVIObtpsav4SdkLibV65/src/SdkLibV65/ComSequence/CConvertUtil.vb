@@ -58,6 +58,8 @@ Namespace SdkLibV65.ComSequence
             Dim targetList As New CAccessPermissionCollection
             Dim m_AccessPermission As CAccessPermission
             For iLoop As Integer = 0 To sourceList.Count - 1
+                ' The program passes a LoadConfig for every function; BackupV65 names fewer, and the others have no place here.
+                If Not [Enum].IsDefined(GetType(BackupV65.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList.Item(iLoop).FunctionKind.ToString) Then Continue For
                 m_AccessPermission = New CAccessPermission
                 ' Maps the enum by member name, not by number. ToString gives the plugin name and
                 ' Parse looks up that name in the backup EFunction. A name the backup enum lacks
@@ -78,6 +80,8 @@ Namespace SdkLibV65.ComSequence
             Dim targetList As New CLoadConfigCollection
             Dim m_LoadConfig As CLoadConfig
             For iLoop As Integer = 0 To sourceList.Count - 1
+                ' The program passes a LoadConfig for every function; BackupV65 names fewer, and the others have no place here.
+                If Not [Enum].IsDefined(GetType(BackupV65.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList.Item(iLoop).FunctionKind.ToString) Then Continue For
                 m_LoadConfig = New CLoadConfig
                 m_LoadConfig.FunctionKind = DirectCast(System.Enum.Parse(GetType(BackupV65.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList.Item(iLoop).FunctionKind.ToString), BackupV65.MfpData.DeviceManagement.CEnumDefine.EFunction)
                 m_LoadConfig.CanOperate = sourceList.Item(iLoop).CanOperate

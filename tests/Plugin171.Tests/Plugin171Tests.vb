@@ -1,0 +1,177 @@
+Imports PluginDefine = DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth
+Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin
+Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.Main
+
+''' <summary>
+''' Plug-in 171 as the program drives it (042's OpenDevice: the folders and the device's
+''' management info are set, ConfirmAdmin, then GetDeviceInfoForm, whose window loads the device
+''' when it is shown), against the stand-in device (stubs/OpenApiDevice) started in process with
+''' SdkLibV65.Tests' device-v65.xml.
+''' </summary>
+Public Class Plugin171Tests
+    Implements IDisposable
+
+    Private Const Password As String = "12345678"
+    Private Const CryptoKey As String = "plugin171-tests"
+    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "Plugin171Tests" & Guid.NewGuid().ToString("N"))
+    Private m_Device As OpenApiDevice.DeviceServer
+    Private ReadOnly m_Views As New List(Of Form)
+
+    Public Sub New()
+        Directory.CreateDirectory(m_Folder)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device-v65.xml"), Path.Combine(m_Folder, "device.xml"))
+        m_Device = New OpenApiDevice.DeviceServer(Path.Combine(m_Folder, "device.xml"))
+        m_Device.Start(0)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each view As Form In m_Views
+            view.Dispose()
+        Next
+        m_Device.Stop()
+        Directory.Delete(m_Folder, True)
+    End Sub
+
+    ''' <summary>The plug-in set up as the program sets it up for a device it opens.</summary>
+    Private Function NewPlugin(Optional ByVal localFileName As String = Nothing) As CIcarusPh10Plugin
+        Dim plugin As New CIcarusPh10Plugin With {.DataFolderPath = m_Folder & Path.DirectorySeparatorChar, .LogFolderPath = m_Folder, .HelpFolderPath = m_Folder, .CryptoKey = CryptoKey, .MessageBoxTitle = "Plugin171Tests"}
+        Dim dmi As New CDeviceManagementInfo With {.HostAddress = "127.0.0.1:" & m_Device.Port, .RegisterName = "stand-in"}
+        ' The address book and the users and tracks (Authentication) are read, nothing else.
+        For Each func As PluginDefine.CEnumDefine.EFunction In [Enum].GetValues(GetType(PluginDefine.CEnumDefine.EFunction)).Cast(Of PluginDefine.CEnumDefine.EFunction).Distinct()
+            Dim config As New CLoadConfig(func)
+            config.DoLoad = (func = PluginDefine.CEnumDefine.EFunction.Address OrElse func = PluginDefine.CEnumDefine.EFunction.Authentication)
+            dmi.LoadConfigList.Add(config)
+        Next
+        If localFileName IsNot Nothing Then
+            dmi.IsLocalFileManagement = True
+            dmi.LocalFileName = localFileName
+        End If
+        plugin.TargetDeviceManagementInfo = dmi
+        Return plugin
+    End Function
+
+    ''' <summary>
+    ''' Opens the device as the program does after the admin check and shows its window, which
+    ''' loads the device; any dialog on the way is answered with its default button.
+    ''' </summary>
+    Private Function Open(ByVal plugin As CIcarusPh10Plugin) As FDeviceView
+        plugin.TargetDeviceManagementInfo.AdminInfo.Password = Password
+        Dim view As FDeviceView = Assert.IsType(Of FDeviceView)(plugin.GetDeviceInfoForm())
+        m_Views.Add(view)
+        Answering(Sub()
+                      view.Show()
+                      Dim until As Date = Date.Now.AddSeconds(30)
+                      Do While view.TargetDevice Is Nothing AndAlso Date.Now < until
+                          Application.DoEvents()
+                      Loop
+                  End Sub, AddressOf TypeAdminPassword)
+        Assert.NotNull(view.TargetDevice)
+        Return view
+    End Function
+
+    ''' <summary>SdkLibV65's load asks the password in its own view (txtPassword_No, txtPasswordConfirm_No).</summary>
+    Private Shared Sub TypeAdminPassword(ByVal dialog As Form)
+        For Each name As String In {"txtPassword_No", "txtPasswordConfirm_No"}
+            For Each box As Control In dialog.Controls.Find(name, True)
+                box.Text = Password
+            Next
+        Next
+    End Sub
+
+    Private Shared Function Registered(ByVal abbrs As CAbbrCollection) As IEnumerable(Of String)
+        Return abbrs.Cast(Of CAbbr).Where(Function(a) a.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(a) a.Name).ToList()
+    End Function
+
+    <Fact>
+    Public Sub FirstLoadShowsTheAddressBookUsersAndTracks()
+        Dim view As FDeviceView = Open(NewPlugin())
+
+        Assert.Equal({"Sales", "Support", "Accounts"}, Registered(view.TargetDevice.DeviceData.Address.AbbrCollection))
+        Assert.Equal({"alice", "bob"}, view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName))
+
+        Dim abbrView As Form = ShowFunction(view, CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Assert.Equal({"Sales", "Support", "Accounts"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
+        ' The users', tracks' and device's pages open on the loaded data.
+        ShowFunction(view, CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        ShowFunction(view, CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
+        ShowFunction(view, CIcarusPh10PluginTypes.FunctionTreeNodeType.DeviceSystemType, "MfpDeviceInfo")
+    End Sub
+
+    <Fact>
+    Public Sub WrongAdminPasswordIsRefused()
+        Dim plugin As CIcarusPh10Plugin = NewPlugin()
+        Dim confirmed As Boolean = True
+        Answering(Sub() confirmed = plugin.ConfirmAdmin("wrong", Nothing))
+        Assert.False(confirmed)
+        Answering(Sub() confirmed = plugin.ConfirmAdmin(Password, Nothing))
+        Assert.True(confirmed)
+    End Sub
+
+    <Fact>
+    Public Sub EntryEditedInTheWindowAndWrittenIsOnTheDeviceWhenOpenedAgain()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim abbrView As Form = ShowFunction(view, CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Dim list As ListView = Find(Of ListView)(abbrView, "lstAbbr")
+        list.Items(1).Selected = True
+        Assert.Equal({"FSingleEdit"}, Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(),
+                                                Sub(dialog) Find(Of TextBox)(dialog, "txtName").Text = "Service desk"))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"Sales", "Service desk", "Accounts"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
+    End Sub
+
+    <Fact>
+    Public Sub LocalFileSavedAndOpenedAgainGivesTheSameData()
+        Dim plugin As CIcarusPh10Plugin = NewPlugin()
+        Dim view As FDeviceView = Open(plugin)
+        Dim exported As String = Path.Combine(m_Folder, "exported.dat")
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, exported, CryptoKey))
+
+        Assert.True(plugin.SaveLocalFile(exported, CryptoKey, Path.Combine(m_Folder, "saved.dat"), CryptoKey))
+        Dim opened As FDeviceView = Open(NewPlugin("saved.dat"))
+        Assert.Equal({"Sales", "Support", "Accounts"}, Registered(opened.TargetDevice.DeviceData.Address.AbbrCollection))
+    End Sub
+
+    ''' <summary>Answers the backup import's file dialog with the file and its key prompt with the key.</summary>
+    Private Shared Sub ChooseBackup(ByVal dialog As Form, ByVal fileName As String, ByVal key As String)
+        Dim owner As Reflection.FieldInfo = dialog.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If owner IsNot Nothing AndAlso TypeOf owner.GetValue(dialog) Is FileDialog Then
+            For Each box As Control In dialog.Controls
+                If box.GetType() Is GetType(ComboBox) AndAlso CType(box, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then box.Text = fileName
+            Next
+        ElseIf dialog.Name = "FInputCryptoKey" Then
+            Find(Of TextBox)(dialog, "txtKey").Text = key
+        End If
+    End Sub
+
+    ''' <summary>The device's data as loaded, changed by the caller, exported as a backup file with the plug-in's key.</summary>
+    Private Function Backup(ByVal change As Action(Of DRADEVIO.bt.psa.v4.DataObjectV65.CDevice)) As String
+        Dim plugin As CIcarusPh10Plugin = NewPlugin()
+        Dim view As FDeviceView = Open(plugin)
+        Dim fileName As String = Path.Combine(m_Folder, "backup.bin")
+        change(view.TargetDevice)
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, fileName, CryptoKey))
+        Return fileName
+    End Function
+
+    <Fact>
+    Public Sub AddressBookImportedFromABackupFileWithItsKeyOnly()
+        Dim file As String = Backup(Sub(device) device.DeviceDataB02.Address.AbbrCollection(1).Name = "Imported desk")
+
+        Dim wrongKey As FDeviceView = Open(NewPlugin())
+        ShowFunction(wrongKey, CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Answering(Sub() ClickMenu(wrongKey, "MenuItem_0_3_0"), Sub(dialog) ChooseBackup(dialog, file, "wrong key"))
+        Assert.DoesNotContain("Imported desk", wrongKey.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).Select(Function(a) a.Name))
+
+        Dim rightKey As FDeviceView = Open(NewPlugin())
+        ShowFunction(rightKey, CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Answering(Sub() ClickMenu(rightKey, "MenuItem_0_3_0"), Sub(dialog) ChooseBackup(dialog, file, CryptoKey))
+        Assert.Contains("Imported desk", rightKey.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).Select(Function(a) a.Name))
+    End Sub
+
+End Class
