@@ -37,13 +37,14 @@ Public Class Plugin171Tests
     End Sub
 
     ''' <summary>The plug-in set up as the program sets it up for a device it opens.</summary>
-    Private Function NewPlugin(Optional ByVal localFileName As String = Nothing) As CIcarusPh10Plugin
+    Private Function NewPlugin(Optional ByVal localFileName As String = Nothing, Optional ByVal everyFunction As Boolean = False) As CIcarusPh10Plugin
         Dim plugin As New CIcarusPh10Plugin With {.DataFolderPath = m_Folder & Path.DirectorySeparatorChar, .LogFolderPath = m_Folder, .HelpFolderPath = m_Folder, .CryptoKey = CryptoKey, .MessageBoxTitle = "Plugin171Tests"}
         Dim dmi As New CDeviceManagementInfo With {.HostAddress = "127.0.0.1:" & m_Device.Port, .RegisterName = "stand-in"}
-        ' The address book and the users and tracks (Authentication) are read, nothing else.
+        ' The address book and the users and tracks (Authentication) are read, nothing else, unless
+        ' every function is, as the program's device list gives them.
         For Each func As PluginDefine.CEnumDefine.EFunction In [Enum].GetValues(GetType(PluginDefine.CEnumDefine.EFunction)).Cast(Of PluginDefine.CEnumDefine.EFunction).Distinct()
             Dim config As New CLoadConfig(func)
-            config.DoLoad = (func = PluginDefine.CEnumDefine.EFunction.Address OrElse func = PluginDefine.CEnumDefine.EFunction.Authentication)
+            config.DoLoad = everyFunction OrElse func = PluginDefine.CEnumDefine.EFunction.Address OrElse func = PluginDefine.CEnumDefine.EFunction.Authentication
             dmi.LoadConfigList.Add(config)
         Next
         If localFileName IsNot Nothing Then
@@ -88,7 +89,7 @@ Public Class Plugin171Tests
 
     <Fact>
     Public Sub FirstLoadShowsTheAddressBookUsersAndTracks()
-        Dim view As FDeviceView = Open(NewPlugin())
+        Dim view As FDeviceView = Open(NewPlugin(everyFunction:=True))
 
         Assert.Equal({"Sales", "Support", "Accounts"}, Registered(view.TargetDevice.DeviceData.Address.AbbrCollection))
         Assert.Equal({"alice", "bob"}, view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName))

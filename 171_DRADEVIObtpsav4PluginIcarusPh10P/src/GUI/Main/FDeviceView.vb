@@ -179,10 +179,10 @@ Namespace GUI.Main
                     parent.Nodes.Add(node)
                 End If
             Next
-            ' Roots without a child that has a window are dropped.
+            ' Roots without a child that has a window leave the tree. CParameterInfo keeps their nodes:
+            ' its admin tree update reads the admin root's node when the admin settings are loaded.
             For Each root As TreeNode In tvwFunction.Nodes.Cast(Of TreeNode).ToList()
                 If root.Nodes.Count = 0 AndAlso Not HasView(CType(root.Tag, CIcarusPh10PluginTypes.FunctionTreeNodeType)) Then
-                    m_ParameterInfo.FunctionNodeArray(Array.IndexOf(m_ParameterInfo.FunctionValueArray, root.Tag)) = Nothing
                     root.Remove()
                 End If
             Next
