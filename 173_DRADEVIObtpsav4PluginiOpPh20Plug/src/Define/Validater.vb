@@ -61,11 +61,6 @@ Namespace Define
             Return Execute(objTarget)
         End Function
 
-        ''' <summary>Checks one object that is read together with its parent setting, as Execute does.</summary>
-        Public Shared Function Executes(ByVal objTarget As Object, ByVal objParent As Object) As Boolean
-            Return Execute(objParent, objTarget)
-        End Function
-
         ''' <summary>Checks every object of a list; True when all pass.</summary>
         Public Shared Function Executes(ByVal objTargets As IEnumerable) As Boolean
             For Each objTarget As Object In objTargets
@@ -76,7 +71,7 @@ Namespace Define
             Return True
         End Function
 
-        ''' <summary>Checks one object, with the setting it is read with where it has one (plug-in 174 calls it so).</summary>
+        ''' <summary>Checks one object, with the setting it is read with where it has one (plug-ins 174 and 171 call it so).</summary>
         Public Shared Function Executes(ByVal objTarget As Object, Optional ByVal objParent As Object = Nothing) As Boolean
             Return Execute(objTarget)
         End Function
