@@ -260,7 +260,7 @@ Namespace GUI.Main.Controls
                     For Each trackInfo In objDeviceInfo.DeviceData.Authentication.TrackCollection
                         ' Unnamed tracks and tracks flagged for deletion are not passed as
                         ' existing keys.
-                        If trackInfo.TrackSetting.TrackName <> "" And trackInfo.EditFlag <> CEnumDefine.EEditFlag.Delete Then
+                        If trackInfo.TrackSetting.TrackName <> "" And trackInfo.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                             .KeyList.Add(trackInfo.TrackSetting.TrackName)
                         End If
                     Next
@@ -330,7 +330,7 @@ Namespace GUI.Main.Controls
         ''' </summary>
         Public Shared Sub SaveTabTextAbbr(ByVal objAddress As CAddress, ByVal objParameterInfo As CParameterInfo)
             Dim i As Integer
-            Dim abbr As CAbbr
+            Dim abbr As DataObjectV345.Device.Address.CAbbr
             Dim dataItem As StringBuilder
             Dim filePath As String
             Dim cMsg As CMessageBox

@@ -111,7 +111,7 @@ Namespace GUI.Main.Controls
                     ' Names of accounts that are marked for deletion or that have no name are left
                     ' out of the key list.
                     For Each objTrack In objDeviceInfo.DeviceData.Authentication.TrackCollection
-                        If Not objTrack.TrackSetting.TrackName = "" And Not objTrack.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                        If Not objTrack.TrackSetting.TrackName = "" And Not objTrack.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                             .KeyList.Add(objTrack.TrackSetting.TrackName)
                         End If
                     Next

@@ -86,7 +86,7 @@ Namespace GUI.Main.Controls
         ''' <summary>CommonSettingの共通項目セット(LDAPImportLib)</summary>
         ''' <param name ="objCommonSetting">変更するCommonSetting</param>
         ''' <param name ="blnZenkaku">全角文字は出力時にエラーとするか</param>
-        Private Sub setCommonSetting(ByVal objCommonSetting As Data.Info.Parameter.CCommonSetting, ByVal blnZenkaku As Boolean)
+        Private Sub setCommonSetting(ByVal objCommonSetting As v4.Library.LDAPImportLibV40.Data.Info.Parameter.CCommonSetting, ByVal blnZenkaku As Boolean)
             ' Only the directory-server overload sets the registry location.
             With objCommonSetting
                 .ParentForm = myParentForm
