@@ -407,7 +407,7 @@ Namespace GUI.Main.Controls
 
             Select Case objLDAPImportController.Result.Status
 
-                Case v4LDAPImportLibConstantFixed.EStatus.OK
+                Case v4LDAPImportLibConstantFixed.EStatus.Completed
 
                     'リスト選択数に応じた読込み開始番号
                     Select Case objLDAPImportController.Result.LimitListSelect
@@ -516,11 +516,11 @@ Namespace GUI.Main.Controls
                         strResource = "Message_FailedDataLoad"
                     End If
 
-                Case v4LDAPImportLibConstantFixed.EStatus.NG
+                Case v4LDAPImportLibConstantFixed.EStatus.Failed
 
                     strResource = "Message_FailedDataLoad"
 
-                Case v4LDAPImportLibConstantFixed.EStatus.CANCEL
+                Case v4LDAPImportLibConstantFixed.EStatus.Canceled
 
                     strResource = "Message_CancelDataLoad"
 
