@@ -1,0 +1,18 @@
+Imports AppOption = DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
+
+Namespace V515stoV345
+    ''' <summary>
+    ''' V5.15s to V345 through V5.0: V515stoV50, then part 053's V50toV345 (a default CAppOption).
+    ''' </summary>
+    Public Class CConvertDevice
+
+        Public Shared Function DeviceToV345(ByVal _Device As DRADEVIO.bt.psa.v4.DataObjectV515s.CDevice) As DRADEVIO.bt.psa.v4.DataObjectV345.CDevice
+            Return DRADEVIO.bt.psa.v4.DataConvertV50.UnityToUnity.V50toV345.CConvertDevice.DeviceToV345(V515stoV50.CConvertDevice.DeviceToV50(_Device))
+        End Function
+
+        Public Shared Function DataDataToV345(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.CDeviceData) As DRADEVIO.bt.psa.v4.DataObjectV345.Device.CDeviceData
+            Return DRADEVIO.bt.psa.v4.DataConvertV50.UnityToUnity.V50toV345.CConvertDevice.DataDataToV345(V515stoV50.CConvertDevice.DataDataToV50(source), New AppOption.CAppOption)
+        End Function
+
+    End Class
+End Namespace

@@ -1,0 +1,18 @@
+Imports AppOption = DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
+
+Namespace V515stoV401
+    ''' <summary>
+    ''' V5.15s to V401 through V5.0: V515stoV50, then part 053's V50toV401 (a default CAppOption).
+    ''' </summary>
+    Public Class CConvertDevice
+
+        Public Shared Function DeviceToV401(ByVal _Device As DRADEVIO.bt.psa.v4.DataObjectV515s.CDevice) As DRADEVIO.bt.psa.v4.DataObjectV401.CDevice
+            Return DRADEVIO.bt.psa.v4.DataConvertV50.UnityToUnity.V50toV401.CConvertDevice.DeviceToV401(V515stoV50.CConvertDevice.DeviceToV50(_Device))
+        End Function
+
+        Public Shared Function DataDataToV401(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.CDeviceData) As DRADEVIO.bt.psa.v4.DataObjectV401.Device.CDeviceData
+            Return DRADEVIO.bt.psa.v4.DataConvertV50.UnityToUnity.V50toV401.CConvertDevice.DataDataToV401(V515stoV50.CConvertDevice.DataDataToV50(source), New AppOption.CAppOption)
+        End Function
+
+    End Class
+End Namespace
