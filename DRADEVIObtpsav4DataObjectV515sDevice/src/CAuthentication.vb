@@ -1,214 +1,217 @@
-Imports System.Xml.Serialization
-
 ''' <summary>
-''' Holds a device's user authentication data: one auth setting, the user and track lists, the
-''' device capability and the middle server info. Every member starts as a new object, so a
-''' fresh instance has no null members unless a setter stores Nothing.
+''' Authentication settings for one device. Every member starts as a new instance, so Copy and
+''' Equals call into them without Nothing checks. Assigning Nothing through a setter removes that
+''' guarantee.
 ''' </summary>
-<XmlType(Namespace:="DataObjectV515s.Device")> _
+<System.Xml.Serialization.XmlType(Namespace:="DataObjectV515s.Device")> _
 Public Class CAuthentication
 
-#Region " Private Values "
+#Region "プロパティ"
 
-    ' Authentication - There is only one.
-    Private myAuthSetting As New DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.CAuthSetting            ' AuthenticationSetting setting
-    Private myUserCollection As New DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.CUserInfoCollection      ' UserCollection setting
-    Private myTrackCollection As New DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.CTrackInfoCollection    ' TrackCollection setting
-    Private myAuthCapability As New DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.CAuthCapability
+    Private myAuthSetting As New UserAuth.CAuthSetting
+    Private myUserCollection As New UserAuth.CUserInfoCollection
+    Private myTrackCollection As New UserAuth.CTrackInfoCollection
+    Private myAuthCapability As New UserAuth.CAuthCapability
+    Private myMiddleServerInf As New UserAuth.CMiddleServerInf
+    Private myAuthCustomPatternSetting As New UserAuth.CAuthCustomPatternSetting
 
-    Private myMiddleServerInf As New DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.CMiddleServerInf
-
-#End Region
-
-#Region " Public Properties "
-
-
-    ''' <summary>
-    ''' Setters store the reference they are given, with no copy, so callers holding the same
-    ''' object see each other's changes. Use Copy to get an independent object.
-    ''' </summary>
-    Public Property AuthSetting() As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.CAuthSetting
+    Public Property AuthSetting() As UserAuth.CAuthSetting
         Get
             Return myAuthSetting
         End Get
-
-        Set(ByVal Value As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.CAuthSetting)
+        Set(ByVal Value As UserAuth.CAuthSetting)
             myAuthSetting = Value
         End Set
     End Property
 
-    Public Property UserCollection() As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.CUserInfoCollection
+    Public Property UserCollection() As UserAuth.CUserInfoCollection
         Get
             Return myUserCollection
         End Get
-
-        Set(ByVal Value As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.CUserInfoCollection)
+        Set(ByVal Value As UserAuth.CUserInfoCollection)
             myUserCollection = Value
         End Set
     End Property
 
-    Public Property TrackCollection() As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.CTrackInfoCollection
+    Public Property TrackCollection() As UserAuth.CTrackInfoCollection
         Get
             Return myTrackCollection
         End Get
-
-        Set(ByVal Value As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.CTrackInfoCollection)
+        Set(ByVal Value As UserAuth.CTrackInfoCollection)
             myTrackCollection = Value
         End Set
     End Property
 
-    Public Property AuthCapability() As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.CAuthCapability
+    Public Property AuthCapability() As UserAuth.CAuthCapability
         Get
             Return myAuthCapability
         End Get
-
-        Set(ByVal Value As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.CAuthCapability)
+        Set(ByVal Value As UserAuth.CAuthCapability)
             myAuthCapability = Value
         End Set
     End Property
 
-    Public Property MiddleServerInf() As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.CMiddleServerInf
+    Public Property MiddleServerInf() As UserAuth.CMiddleServerInf
         Get
             Return myMiddleServerInf
         End Get
-
-        Set(ByVal Value As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.CMiddleServerInf)
+        Set(ByVal Value As UserAuth.CMiddleServerInf)
             myMiddleServerInf = Value
+        End Set
+    End Property
+
+    Public Property AuthCustomPatternSetting() As UserAuth.CAuthCustomPatternSetting
+        Get
+            Return myAuthCustomPatternSetting
+        End Get
+        Set(ByVal Value As UserAuth.CAuthCustomPatternSetting)
+            myAuthCustomPatternSetting = Value
         End Set
     End Property
 
 #End Region
 
-#Region " Constructor/Destructor "
+#Region "初期化メソッド"
 
+    ''' <summary>
+    ''' This stays public and parameterless because XmlSerializer needs it. The field initialisers
+    ''' have already built every member.
+    ''' </summary>
     Public Sub New()
 
     End Sub
 
-
 #End Region
 
-
-#Region " Public Methods "
+#Region "データ複製用メソッド"
 
     ''' <summary>
-    ''' Deep copy, because each member builds a new object through its own Copy. A member set to
-    ''' Nothing makes this throw.
+    ''' This is a deep copy. Each member comes from its own Copy, so the result shares no member
+    ''' objects with this instance.
     ''' </summary>
     Public Function Copy() As CAuthentication
-        Dim setData As New CAuthentication
-        With setData
-            .AuthSetting = AuthSetting.Copy
-            .UserCollection = UserCollection.Copy
-            .TrackCollection = TrackCollection.Copy
-            .AuthCapability = AuthCapability.Copy
-            .MiddleServerInf = MiddleServerInf.Copy
+        Dim objInfo As New CAuthentication
+        With objInfo
+            .AuthSetting = Me.AuthSetting.Copy()
+            .UserCollection = Me.UserCollection.Copy()
+            .TrackCollection = Me.TrackCollection.Copy()
+            .AuthCapability = Me.AuthCapability.Copy()
+            .MiddleServerInf = Me.MiddleServerInf.Copy()
+            .AuthCustomPatternSetting = Me.AuthCustomPatternSetting.Copy()
         End With
-        Return setData
-
+        Return objInfo
     End Function
 
     ''' <summary>
-    ''' Compares member by member and returns at the first difference. objInfo must not be
-    ''' Nothing, because its members are read without a check.
+    ''' objInfo must not be Nothing. Members are compared in declaration order, and the first
+    ''' difference returns False.
     ''' </summary>
-    Public Overloads Function Equals(ByVal objInfo As CAuthentication) As Boolean
+    Public Function Equals(ByVal objInfo As CAuthentication) As Boolean
         With objInfo
-            If AuthSetting.Equals(.AuthSetting) = False Then Return False
-            If UserCollection.Equals(.UserCollection) = False Then Return False
-            If TrackCollection.Equals(.TrackCollection) = False Then Return False
-            If AuthCapability.Equals(.AuthCapability) = False Then Return False
-            If MiddleServerInf.Equals(.MiddleServerInf) = False Then Return False
+            If Me.AuthSetting.Equals(.AuthSetting) = False Then Return False
+            If Me.UserCollection.Equals(.UserCollection) = False Then Return False
+            If Me.TrackCollection.Equals(.TrackCollection) = False Then Return False
+            If Me.AuthCapability.Equals(.AuthCapability) = False Then Return False
+            If Me.MiddleServerInf.Equals(.MiddleServerInf) = False Then Return False
+            If Me.AuthCustomPatternSetting.Equals(.AuthCustomPatternSetting) = False Then Return False
         End With
         Return True
-
     End Function
 
-
     ''' <summary>
-    ''' Gives the number of user entries for the current mode. Only the two user modes return a
-    ''' nonzero count: UserAuth gets the whole MaxEntry, and UserAuthAndTrack gets only the
-    ''' share assigned to users.
+    ''' 設定可能な最大ユーザー登録件数を計算する。
     ''' </summary>
     Public Function GetUserMaxEntryCount() As Integer
-        Select Case AuthSetting.SimpleAuthenticateMode
-            Case DataObjectV515s.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
-                Return 0
-            Case DataObjectV515s.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
-                Return 0
-            Case DataObjectV515s.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
-                Return 0
-            Case DataObjectV515s.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
-                Return Convert.ToInt32(AuthCapability.MaxEntry)
-            Case DataObjectV515s.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
-                Return Convert.ToInt32(AuthSetting.AuthMode.AssignedAuthUser)
-            Case DataObjectV515s.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
-                Return 0
+        Dim iUserMaxEntryCount As Integer
+
+        ' Only the two UserAuth modes allow registered users. Every other mode, including unlisted
+        ' values, gives 0. With UserAuthAndTrack the limit is the count assigned to users, not the
+        ' device capacity.
+        Select Case Me.AuthSetting.SimpleAuthenticateMode
+
+            Case UserAuth.CAuthSetting.EAuthModeSimple.None
+                iUserMaxEntryCount = 0
+            Case UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
+                iUserMaxEntryCount = 0
+            Case UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
+                iUserMaxEntryCount = 0
+            Case UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
+                iUserMaxEntryCount = Convert.ToInt32(Me.AuthCapability.MaxEntry)
+            Case UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
+                ''--- Redmine #1185
+                iUserMaxEntryCount = Convert.ToInt32(Me.AuthSetting.AuthMode.AssignedAuthUser)
+            Case UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
+                iUserMaxEntryCount = 0
             Case Else
-                Return 0
+                iUserMaxEntryCount = 0
+
         End Select
+
+        Return iUserMaxEntryCount
+
     End Function
 
     ''' <summary>
-    ''' Changes the AssignedAuthUser value to fall between min and 
-    ''' max.
+    ''' ユーザー認証と部課制認証の設定の場合、認証ユーザー割当数を min～max の範囲に補正する。
     ''' </summary>
-    ''' <param name="min"></param>
-    ''' <param name="max"></param>
-    ''' <remarks></remarks>
+    ''' <remarks>ユーザー認証と部課制認証の設定以外の場合は何もしない。</remarks>
     Public Sub UpdateAssignedAuthUserCount(ByVal min As Integer, ByVal max As Integer)
-        ' Only the combined user-and-track mode keeps an assigned user count, so the value is
-        ' left alone in every other mode.
-        If AuthSetting.SimpleAuthenticateMode = DataObjectV515s.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
-            Dim Count As Integer
-            Count = Convert.ToInt32(AuthSetting.AuthMode.AssignedAuthUser)
-            ' Clamps the count to the range min to max. Min is checked first, so if min is
-            ' greater than max the result is min. For example, with min 0 and max 1000, a
-            ' stored "1200" becomes "1000".
-            If Count < min Then
-                Count = min
-            Else
-                If Count > max Then
-                    Count = max
-                End If
-            End If
-            ' Written back as text because the value is kept as a string. Convert.ToInt32
-            ' above throws FormatException if that text is not a number.
-            AuthSetting.AuthMode.AssignedAuthUser = Count.ToString()
+
+        If Me.AuthSetting.SimpleAuthenticateMode <> UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
+            Exit Sub
         End If
 
-    End Sub
+        Dim count As Integer = Convert.ToInt32(Me.AuthSetting.AuthMode.AssignedAuthUser)
 
+        ' For example, with min 1 and max 1000, a stored "1200" becomes "1000" and "0" becomes
+        ' "1". If min is greater than max, a count below min still ends at min.
+        If count < min Then
+            count = min
+        ElseIf count > max Then
+            count = max
+        End If
+
+        ' The count is stored as decimal text. GetUserMaxEntryCount and GetTrackMaxEntryCount read
+        ' it back with Convert.ToInt32.
+        Me.AuthSetting.AuthMode.AssignedAuthUser = count.ToString
+
+    End Sub
     ''' <summary>
-    ''' Gives the number of track entries for the current mode. The track-only modes get the
-    ''' whole MaxEntry. In the combined mode users and tracks share MaxEntry, so this result and
-    ''' GetUserMaxEntryCount add up to MaxEntry.
+    ''' 設定可能な最大部課制登録件数を計算する。
     ''' </summary>
     Public Function GetTrackMaxEntryCount() As Integer
-        Dim TrackMax As Integer
-        Select Case AuthSetting.SimpleAuthenticateMode
-            Case DataObjectV515s.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
-                Return 0
-            Case DataObjectV515s.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
-                Return Convert.ToInt32(AuthCapability.MaxEntry)
-            Case DataObjectV515s.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
-                Return Convert.ToInt32(AuthCapability.MaxEntry)
-            Case DataObjectV515s.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
-                Return 0
-            Case DataObjectV515s.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
-                ' Example: MaxEntry 1000 with AssignedAuthUser "300" leaves 700 for tracks.
-                Dim total As Integer = Convert.ToInt32(AuthCapability.MaxEntry)
-                Dim assignedAuthUser As Integer = Convert.ToInt32(AuthSetting.AuthMode.AssignedAuthUser)
-                Return total - assignedAuthUser
-            Case DataObjectV515s.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
-                Return 0
-            Case Else
-                ' TrackMax is never assigned, so an unknown mode gives 0, the same as
-                ' ErrorMode.
-                Return TrackMax
-        End Select
-    End Function
+        Dim iParamSupportDepertmentCode As Integer
 
+        Dim maxEntry As Integer
+        Dim assignUserMaxEntryCount As Integer
+
+        ' This mirrors GetUserMaxEntryCount: the track modes get the full capacity. Unlisted modes
+        ' keep the variable's default of 0.
+        Select Case Me.AuthSetting.SimpleAuthenticateMode
+            Case UserAuth.CAuthSetting.EAuthModeSimple.None
+                iParamSupportDepertmentCode = 0
+            Case UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
+                iParamSupportDepertmentCode = Convert.ToInt32(Me.AuthCapability.MaxEntry)
+            Case UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
+                iParamSupportDepertmentCode = Convert.ToInt32(Me.AuthCapability.MaxEntry)
+            Case UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
+                iParamSupportDepertmentCode = 0
+            Case UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
+                '--- Redmine #1185
+                maxEntry = Convert.ToInt32(Me.AuthCapability.MaxEntry)
+                assignUserMaxEntryCount = Convert.ToInt32(Me.AuthSetting.AuthMode.AssignedAuthUser)
+                ' Users and departments share the capacity. With MaxEntry 1000 and
+                ' AssignedAuthUser 300, departments get 700 and GetUserMaxEntryCount gives users
+                ' 300.
+                iParamSupportDepertmentCode = maxEntry - assignUserMaxEntryCount
+
+            Case UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
+                iParamSupportDepertmentCode = 0
+            Case Else
+        End Select
+
+        Return iParamSupportDepertmentCode
+    End Function
 #End Region
 
 End Class

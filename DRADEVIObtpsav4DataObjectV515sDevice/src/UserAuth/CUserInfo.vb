@@ -476,7 +476,7 @@ Public Class CUserInfo
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function HasAuthData(ByVal deviceAuthType As AuthDataTypeEnum) As Boolean
+    Public Function HasAuthData(ByVal deviceAuthType As AuthDataTypeEnum, Optional ByVal sBioType As String = "") As Boolean
         ' Gives True only when data is present, the type is not None and the byte count fits the
         ' type.
         If Me.UserAuthData Is Nothing Then
@@ -497,6 +497,10 @@ Public Class CUserInfo
 
         Select Case deviceAuthType
             Case AuthDataTypeEnum.Biometric
+                ' A blank device type is filled from sBioType (as V5.0's CUserInfo does).
+                If Me.UserAuthData.BiometricAuthDeviceType Is Nothing OrElse Me.UserAuthData.BiometricAuthDeviceType = "" Then
+                    Me.UserAuthData.BiometricAuthDeviceType = sBioType
+                End If
                 ' Biometric size depends on the device type: Au102 needs 536 bytes, while Au101
                 ' and any other or empty type need 376.
                 If Me.UserAuthData.BiometricAuthDeviceType = "Au101" Then

@@ -9,7 +9,7 @@ Namespace Address.Parameter
     ''' FaxConfiguration Class
     ''' </summary>
     ''' <remarks></remarks>
-    <System.Xml.Serialization.XmlType(Namespace:="DataObjectV515s.Device.Address.Parameter")> _
+    <System.Xml.Serialization.XmlType("FaxConfiguration")> _
     Public Class CFaxConfiguration
 
         ''' <summary>

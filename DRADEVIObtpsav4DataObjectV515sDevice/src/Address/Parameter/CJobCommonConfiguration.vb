@@ -9,7 +9,7 @@ Namespace Address.Parameter
     ''' Groups job, color and image settings. Each part is created in New, and Copy, Equals and
     ''' SetDefault delegate to the part's own method.
     ''' </summary>
-    <XmlType(Namespace:="DataObjectV515s.Device.Address.Parameter")> _
+    <XmlType("JobCommonConfiguration")> _
     Public Class CJobCommonConfiguration
 
         Private myJobInfo As CJobInfo

@@ -1,10 +1,9 @@
 Namespace Address.Parameter
-
     ''' <summary>
     ''' Scan Configuration
     ''' </summary>
     ''' <remarks></remarks>
-    <Xml.Serialization.XmlType(Namespace:="DataObjectV515s.Device.Address.Parameter")> _
+    <Xml.Serialization.XmlType(TypeName:="ScanConfiguration")> _
     Public Class CScanConfiguration
         ''' <summary>
         ''' ä¸¡é¢
@@ -205,6 +204,8 @@ Namespace Address.Parameter
         Private myFileFormat As String = ScanFaxType_Pdf
         Private myEncipherPdfSetting As New CEncipherPdfSetting
         Private myPdfMergeType As String = PdfMergeType_Image
+        Private myOutputPageMode As String = OutputPageMode_AllPage
+        Private myPageUnit As String = "1"
         Private myZoom As New CZoom
         Private myOriginalErase As New COriginalErase
         Private myBind As New CBind
@@ -451,6 +452,24 @@ Namespace Address.Parameter
             End Set
         End Property
 
+        Public Property OutputPageMode() As String
+            Get
+                Return myOutputPageMode
+            End Get
+            Set(ByVal value As String)
+                myOutputPageMode = value
+            End Set
+        End Property
+
+        Public Property PageUnit() As String
+            Get
+                Return myPageUnit
+            End Get
+            Set(ByVal value As String)
+                myPageUnit = value
+            End Set
+        End Property
+
         ''' <summary>
         ''' ã‚ºãƒ¼ãƒ æ¯”çŽ‡
         ''' </summary>
@@ -656,6 +675,8 @@ Namespace Address.Parameter
                 .FileFormat = Me.FileFormat
                 .EncipherPdfSetting = Me.EncipherPdfSetting.Copy
                 .PdfMergeType = Me.PdfMergeType
+                .OutputPageMode = Me.OutputPageMode
+                .PageUnit = Me.PageUnit
                 .Zoom = Me.Zoom.Copy
                 .OriginalErase = Me.OriginalErase.Copy
                 .Bind = Me.Bind.Copy
@@ -683,11 +704,13 @@ Namespace Address.Parameter
         Public Function Equals(ByVal objInfo As CScanConfiguration) As Boolean
             With objInfo
                 ' Boolean-text fields are compared through their Is* properties, so "True" equals
-                ' "true" and an empty Thick, DividedReading or DoneStamp equals "False". The later
-                ' string fields are compared exactly, with case, and must be non-Nothing on this side.
+                ' "true" and an empty Thick equals "False". The later string fields are compared
+                ' exactly, with case, and must be non-Nothing on this side.
                 If Me.WithPrint.Equals(.WithPrint) = False Then Return False
                 If Me.IsDuplexMode.Equals(.IsDuplexMode) = False Then Return False
                 If Me.IsCoverAndDuplex.Equals(.IsCoverAndDuplex) = False Then Return False
+                ' IsDividedReading and IsDoneStamp pass the text straight to CBool. Both fields
+                ' need Boolean text before Equals runs; a new instance holds "" in each.
                 If Me.IsDividedReading.Equals(.IsDividedReading) = False Then Return False
                 If Me.IsThick.Equals(.IsThick) = False Then Return False
                 If Me.IsMirror.Equals(.IsMirror) = False Then Return False
@@ -854,11 +877,8 @@ Namespace Address.Parameter
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsDividedReading() As Boolean
             Get
-                ' An empty or Nothing value, the starting value, reads as False instead of going
-                ' to CBool, as in IsThick.
-                If myDividedReading Is Nothing OrElse myDividedReading.Length = 0 Then
-                    Return False
-                End If
+                If myDividedReading Is Nothing OrElse myDividedReading.Length = 0 Then Return False
+
                 Return CBool(myDividedReading)
             End Get
             Set(ByVal value As Boolean)
@@ -872,11 +892,8 @@ Namespace Address.Parameter
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsDoneStamp() As Boolean
             Get
-                ' An empty or Nothing value, the starting value, reads as False instead of going
-                ' to CBool, as in IsThick.
-                If myDoneStamp Is Nothing OrElse myDoneStamp.Length = 0 Then
-                    Return False
-                End If
+                If myDoneStamp Is Nothing OrElse myDoneStamp.Length = 0 Then Return False
+
                 Return CBool(myDoneStamp)
             End Get
             Set(ByVal value As Boolean)
@@ -1039,5 +1056,4 @@ Namespace Address.Parameter
 
 
     End Class
-
 End Namespace

@@ -3,7 +3,7 @@ Namespace Address.Parameter
     ''' Send Configurationè¨­å®š
     ''' </summary>
     ''' <remarks></remarks>
-    <Xml.Serialization.XmlType(Namespace:="DataObjectV515s.Device.Address.Parameter")> _
+    <Xml.Serialization.XmlType(TypeName:="SendConfiguration")> _
     Public Class CSendConfiguration
         ''' <summary>
         ''' é€ä¿¡ã‚°ãƒ«ãƒ¼ãƒ—_Scan

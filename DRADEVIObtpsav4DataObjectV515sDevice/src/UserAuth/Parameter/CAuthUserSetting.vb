@@ -1,118 +1,72 @@
-Option Strict On
-Option Explicit On
-Imports System.Xml.Serialization
 Namespace UserAuth.Parameter
     ''' <summary>
-    ''' Serialized under the type name "AuthUserSetting" with no namespace, unlike the date and
-    ''' extension types. Changing TypeName changes the XML.
+    ''' 認証ユーザー設定(1レコード)
     ''' </summary>
     <System.Xml.Serialization.XmlType(TypeName:="AuthUserSetting")> _
     Public Class CAuthUserSetting
-        ''' <summary>
-        ''' Every nested setting object is created here because Copy, Equals and SetDefault call
-        ''' into them without null checks.
-        ''' </summary>
-        Public Sub New()
-            Me.myAuthNo = ""
-            Me.myUserType = "User"
-            Me.myAddress = ""
-            Me.myUserName = ""
-            ' Stored as the string "True". Option Strict On in this file requires the explicit
-            ' ToString.
-            Me.myOverWritePassword = True.ToString
-            Me.myPassword = ""
-            Me.myTargetTrackType = "TrackName"
-            Me.myTrackID = ""
-            Me.myTrackName = ""
-            Me.myFunctionLimit = New CFunctionLimit
-            Me.myTotalPrint = New CTotalPrint
-            Me.myBwPrint = New CBwPrint
-            Me.myColorPrint = New CColorPrint
-            Me.myColorSend = New CUserColorSend
-            ' Card and biometric fields start at AUTHDATA_NOEXIST, and SetDefault restores the
-            ' same value.
-            Me.myCardAuthData = AUTHDATA_NOEXIST
-            Me.myBiometricAuthData = AUTHDATA_NOEXIST
-            Me.myBoxNumberLimit = New CUserBoxLimit
-            Me.myReferLicence = New CUserReferLicence
-            Me.myServerName = ""
-            Me.myIconID = "1"
-        End Sub
 
-        ''' <summary>
-        ''' Nested objects are deep-copied through their own Copy. Strings are assigned directly
-        ''' because they are immutable.
-        ''' </summary>
-        Public Function Copy() As CAuthUserSetting
-            Copy = New CAuthUserSetting
-            With Copy
-                .AuthNo = Me.AuthNo
-                .UserType = Me.UserType
-                .Address = Me.Address
-                .UserName = Me.UserName
-                .OverWritePassword = Me.OverWritePassword
-                .Password = Me.Password
-                .TargetTrackType = Me.TargetTrackType
-                .TrackID = Me.TrackID
-                .TrackName = Me.TrackName
-                .FunctionLimit = Me.FunctionLimit.Copy
-                .TotalPrint = Me.TotalPrint.Copy
-                .BwPrint = Me.BwPrint.Copy
-                .ColorPrint = Me.ColorPrint.Copy
-                .ColorSend = Me.ColorSend.Copy
-                .CardAuthData = Me.CardAuthData
-                .BiometricAuthData = Me.BiometricAuthData
-                .BoxNumberLimit = Me.BoxNumberLimit.Copy
-                .ReferLicence = Me.ReferLicence.Copy
-                .ServerName = Me.ServerName
-                .IconID = Me.IconID
-            End With
-        End Function
-
-        ''' <summary>
-        ''' Stops at the first differing field. Equals starts as False, so every Exit Function
-        ''' returns False.
-        ''' </summary>
-        Public Overloads Function Equals(ByVal objInfo As CAuthUserSetting) As Boolean
-            With objInfo
-                Equals = False
-                If Me.AuthNo.Equals(.AuthNo) = False Then Exit Function
-                If Me.UserType.Equals(.UserType) = False Then Exit Function
-                If Me.Address.Equals(.Address) = False Then Exit Function
-                If Me.UserName.Equals(.UserName) = False Then Exit Function
-                If Me.OverWritePassword.Equals(.OverWritePassword) = False Then Exit Function
-                ' When the argument's Password is Nothing the comparison is skipped, so that
-                ' object matches whatever password this one holds.
-                If .Password IsNot Nothing Then
-                    If Me.Password.Equals(.Password) = False Then Exit Function
-                End If
-                If Me.TargetTrackType.Equals(.TargetTrackType) = False Then Exit Function
-                If Me.TrackID.Equals(.TrackID) = False Then Exit Function
-                If Me.TrackName.Equals(.TrackName) = False Then Exit Function
-                ' Nested comparisons follow each class's own rules; for example, CColorPrint
-                ' ignores Limit while its limit is off.
-                If Me.FunctionLimit.Equals(.FunctionLimit) = False Then Exit Function
-                If Me.TotalPrint.Equals(.TotalPrint) = False Then Exit Function
-                If Me.BwPrint.Equals(.BwPrint) = False Then Exit Function
-                If Me.ColorPrint.Equals(.ColorPrint) = False Then Exit Function
-                If Me.ColorSend.Equals(.ColorSend) = False Then Exit Function
-                If Me.CardAuthData.Equals(.CardAuthData) = False Then Exit Function
-                If Me.BiometricAuthData.Equals(.BiometricAuthData) = False Then Exit Function
-                If Me.BoxNumberLimit.Equals(.BoxNumberLimit) = False Then Exit Function
-                If Me.ReferLicence.Equals(.ReferLicence) = False Then Exit Function
-                If Me.ServerName.Equals(.ServerName) = False Then Exit Function
-                If Me.IconID.Equals(.IconID) = False Then Exit Function
-            End With
-            Return True
-        End Function
-
-        Public Const AUTHDATA_NOEXIST As String = "NoExist"
-        Public Const AUTHDATA_EXIST As String = "Exist"
-
-        ''' <summary>
-        ''' Width used by DispAuthNo for zero padding.
-        ''' </summary>
+        '桁数
         Public Const LENGTH_NUMBER As Integer = 4
+        'BT-816
+        Public Const FUNC_ON As String = "On"
+        ''' <summary>
+        ''' Setters always write these exact texts. The AccountStop and SynchronizedTrack getters
+        ''' compare without regard to case, so "on" or "ON" read as on.
+        ''' </summary>
+        Public Const FUNC_OFF As String = "Off"
+
+        ''' <summary>
+        ''' These are the results of GetFunctionLimitTriStatus: 0 when every function is fully
+        ''' allowed, 2 when every function is off, 1 for any mix.
+        ''' </summary>
+        Public Enum LimitTryStatus
+            AllEnable = 0
+            PartlyDisable = 1
+            AllDisable = 2
+        End Enum
+
+#Region "Member"
+
+        ''' <summary>
+        ''' The initial values below are what a new record serialises. Every field is kept as the
+        ''' text written to or read from the XML.
+        ''' </summary>
+        Private myAuthNo As String = ""
+        Private myUserType As String = "User"
+        Private myAddress As String = ""
+        Private myUserName As String = ""
+        Private myOverWritePassword As String = "True"
+        Private myPassword As String = ""
+        Private myTargetTrackType As String = "TrackName"
+        Private myTrackID As String = ""
+        Private myTrackName As String = ""
+        ''' <summary>
+        ''' The nested objects are created here because Copy, Equals and SetDefault use them without
+        ''' a Nothing check. They must never be set to Nothing.
+        ''' </summary>
+        Private myFunctionLimit As New CFunctionLimit
+        Private myTotalPrint As New CTotalPrint
+        Private myBwPrint As New CBwPrint
+        Private myColorPrint As New CColorPrint
+        Private myColorSend As New CUserColorSend
+        Private myCardAuthData As String = "NoExist"
+        Private myBiometricAuthData As String = "NoExist"
+        Private myBiometricAuthData2 As String = "NoExist"
+
+        Private myNumberOfBox As String = "0"
+        Private myBoxNumberLimit As New CUserBoxLimit
+        Private myReferLicence As New CUserReferLicence
+        Private myServerName As String = ""
+        Private mySynchronizedTrack As String = CAuthUserSetting.FUNC_OFF
+        Private myIconID As String = "1"
+        Private myAccountStop As String = CAuthUserSetting.FUNC_OFF
+        Private myBoxOperation As String = "Public"
+        Private myCopyCustomPattern As New CAuthCustomPattern  '5.5Release
+        Private myScanCustomPattern As New CAuthCustomPattern  '5.5Release
+
+#End Region
+
+#Region "Property"
 
         Public Property AuthNo() As String
             Get
@@ -122,7 +76,6 @@ Namespace UserAuth.Parameter
                 Me.myAuthNo = Value
             End Set
         End Property
-        Private myAuthNo As String
 
         Public Property UserType() As String
             Get
@@ -132,7 +85,6 @@ Namespace UserAuth.Parameter
                 Me.myUserType = Value
             End Set
         End Property
-        Private myUserType As String
 
         Public Property Address() As String
             Get
@@ -142,7 +94,6 @@ Namespace UserAuth.Parameter
                 Me.myAddress = Value
             End Set
         End Property
-        Private myAddress As String
 
         Public Property UserName() As String
             Get
@@ -152,7 +103,6 @@ Namespace UserAuth.Parameter
                 Me.myUserName = Value
             End Set
         End Property
-        Private myUserName As String
 
         Public Property OverWritePassword() As String
             Get
@@ -162,7 +112,6 @@ Namespace UserAuth.Parameter
                 Me.myOverWritePassword = Value
             End Set
         End Property
-        Private myOverWritePassword As String
 
         Public Property Password() As String
             Get
@@ -172,16 +121,15 @@ Namespace UserAuth.Parameter
                 Me.myPassword = Value
             End Set
         End Property
-        Private myPassword As String
+
         Public Property TargetTrackType() As String
             Get
-                Return Me.myTargetTrackType
+                Return myTargetTrackType
             End Get
             Set(ByVal Value As String)
-                Me.myTargetTrackType = Value
+                myTargetTrackType = Value
             End Set
         End Property
-        Private myTargetTrackType As String
 
         Public Property TrackID() As String
             Get
@@ -191,7 +139,6 @@ Namespace UserAuth.Parameter
                 Me.myTrackID = Value
             End Set
         End Property
-        Private myTrackID As String
 
         Public Property TrackName() As String
             Get
@@ -201,7 +148,6 @@ Namespace UserAuth.Parameter
                 Me.myTrackName = Value
             End Set
         End Property
-        Private myTrackName As String
 
         Public Property FunctionLimit() As CFunctionLimit
             Get
@@ -211,47 +157,42 @@ Namespace UserAuth.Parameter
                 Me.myFunctionLimit = Value
             End Set
         End Property
-        Private myFunctionLimit As CFunctionLimit
 
         Public Property TotalPrint() As CTotalPrint
             Get
-                Return Me.myTotalPrint
+                Return myTotalPrint
             End Get
             Set(ByVal Value As CTotalPrint)
-                Me.myTotalPrint = Value
+                myTotalPrint = Value
             End Set
         End Property
-        Private myTotalPrint As CTotalPrint
 
         Public Property BwPrint() As CBwPrint
             Get
-                Return Me.myBwPrint
+                Return myBwPrint
             End Get
             Set(ByVal Value As CBwPrint)
-                Me.myBwPrint = Value
+                myBwPrint = Value
             End Set
         End Property
-        Private myBwPrint As CBwPrint
 
         Public Property ColorPrint() As CColorPrint
             Get
-                Return Me.myColorPrint
+                Return myColorPrint
             End Get
             Set(ByVal Value As CColorPrint)
-                Me.myColorPrint = Value
+                myColorPrint = Value
             End Set
         End Property
-        Private myColorPrint As CColorPrint
 
         Public Property ColorSend() As CUserColorSend
             Get
-                Return Me.myColorSend
+                Return myColorSend
             End Get
             Set(ByVal Value As CUserColorSend)
-                Me.myColorSend = Value
+                myColorSend = Value
             End Set
         End Property
-        Private myColorSend As CUserColorSend
 
         Public Property CardAuthData() As String
             Get
@@ -261,7 +202,6 @@ Namespace UserAuth.Parameter
                 Me.myCardAuthData = Value
             End Set
         End Property
-        Private myCardAuthData As String
 
         Public Property BiometricAuthData() As String
             Get
@@ -271,7 +211,24 @@ Namespace UserAuth.Parameter
                 Me.myBiometricAuthData = Value
             End Set
         End Property
-        Private myBiometricAuthData As String
+
+        Public Property BiometricAuthData2() As String
+            Get
+                Return Me.myBiometricAuthData2
+            End Get
+            Set(ByVal Value As String)
+                Me.myBiometricAuthData2 = Value
+            End Set
+        End Property
+
+        Public Property NumberOfBox() As String
+            Get
+                Return Me.myNumberOfBox
+            End Get
+            Set(ByVal Value As String)
+                Me.myNumberOfBox = Value
+            End Set
+        End Property
 
         Public Property BoxNumberLimit() As CUserBoxLimit
             Get
@@ -281,11 +238,10 @@ Namespace UserAuth.Parameter
                 Me.myBoxNumberLimit = Value
             End Set
         End Property
-        Private myBoxNumberLimit As CUserBoxLimit
 
         ''' <summary>
-        ''' ElementName repeats the property name, which pins the element name even if the property
-        ''' is renamed.
+        ''' This pins the XML element name to "ReferLicence", so renaming the property does not
+        ''' change the stored XML.
         ''' </summary>
         <System.Xml.Serialization.XmlElement(ElementName:="ReferLicence")> _
         Public Property ReferLicence() As CUserReferLicence
@@ -296,7 +252,6 @@ Namespace UserAuth.Parameter
                 Me.myReferLicence = Value
             End Set
         End Property
-        Private myReferLicence As CUserReferLicence
 
         Public Property ServerName() As String
             Get
@@ -306,7 +261,15 @@ Namespace UserAuth.Parameter
                 Me.myServerName = Value
             End Set
         End Property
-        Private myServerName As String
+
+        Public Property SynchronizedTrack() As String
+            Get
+                Return mySynchronizedTrack
+            End Get
+            Set(ByVal value As String)
+                mySynchronizedTrack = value
+            End Set
+        End Property
 
         Public Property IconID() As String
             Get
@@ -316,51 +279,289 @@ Namespace UserAuth.Parameter
                 Me.myIconID = Value
             End Set
         End Property
-        Private myIconID As String
+
+        Public Property AccountStop() As String
+            Get
+                Return myAccountStop
+            End Get
+            Set(ByVal Value As String)
+                myAccountStop = Value
+            End Set
+        End Property
+
+        Public Property BoxOperation() As String
+            Get
+                Return Me.myBoxOperation
+            End Get
+            Set(ByVal Value As String)
+                Me.myBoxOperation = Value
+            End Set
+        End Property
+        ''' <summary>
+        ''' This pins the element name "CopyCustomPattern", so the XML stays the same if the
+        ''' property is renamed.
+        ''' </summary>
+        <System.Xml.Serialization.XmlElement(ElementName:="CopyCustomPattern")> _
+        Public Property CopyCustomPattern() As CAuthCustomPattern  '5.5Release
+            Get
+                Return Me.myCopyCustomPattern
+            End Get
+            Set(ByVal Value As CAuthCustomPattern)
+                Me.myCopyCustomPattern = Value
+            End Set
+        End Property
+        ''' <summary>
+        ''' This pins the element name "ScanCustomPattern", so the XML stays the same if the
+        ''' property is renamed.
+        ''' </summary>
+        <System.Xml.Serialization.XmlElement(ElementName:="ScanCustomPattern")> _
+        Public Property ScanCustomPattern() As CAuthCustomPattern  '5.5Release
+            Get
+                Return Me.myScanCustomPattern
+            End Get
+            Set(ByVal Value As CAuthCustomPattern)
+                Me.myScanCustomPattern = Value
+            End Set
+        End Property
+#End Region
+
+#Region "Constructor"
+        Public Sub New()
+            MyBase.New()
+        End Sub
+#End Region
+
+#Region "Method"
 
         ''' <summary>
-        ''' Display-only. XmlIgnore keeps it out of the serialized XML.
+        ''' 複製を作成する
+        ''' </summary>
+        ''' <returns>複製されたクラス</returns>
+        Public Function Copy() As CAuthUserSetting
+
+            ' This makes a deep copy. Each nested object is copied through its own Copy, so
+            ' changing a limit on the copy never reaches the original. Strings can be shared
+            ' because they are immutable.
+            Dim NewInfo As CAuthUserSetting = New CAuthUserSetting
+
+            With NewInfo
+                .AuthNo = Me.AuthNo
+                .UserType = Me.UserType
+                .Address = Me.Address
+                .UserName = Me.UserName
+                .OverWritePassword = Me.OverWritePassword
+                .Password = Me.Password
+                .TargetTrackType = Me.TargetTrackType
+                .TrackID = Me.TrackID
+                .TrackName = Me.TrackName
+                .FunctionLimit = Me.FunctionLimit.Copy()
+                .TotalPrint = Me.TotalPrint.Copy
+                .BwPrint = Me.BwPrint.Copy
+                .ColorPrint = Me.ColorPrint.Copy
+                .ColorSend = Me.ColorSend.Copy
+                .CardAuthData = Me.CardAuthData
+                .BiometricAuthData = Me.BiometricAuthData
+                .BiometricAuthData2 = Me.BiometricAuthData2
+                .NumberOfBox = Me.NumberOfBox
+                .BoxNumberLimit = Me.BoxNumberLimit.Copy
+                .ReferLicence = Me.ReferLicence.Copy
+                .ServerName = Me.ServerName
+                .SynchronizedTrack = Me.SynchronizedTrack
+                .IconID = Me.IconID
+                .AccountStop = Me.AccountStop
+                .BoxOperation = Me.BoxOperation
+                .CopyCustomPattern = Me.CopyCustomPattern.Copy
+                .ScanCustomPattern = Me.ScanCustomPattern.Copy
+            End With
+
+            Return NewInfo
+        End Function
+
+        ''' <summary>
+        ''' 同一の情報かを比較する
+        ''' </summary>
+        ''' <param name="objInfo">比較対象のデータ </param>
+        ''' <returns>True:同一データ False:同一のデータではない</returns>
+        Public Function Equals(ByVal objInfo As CAuthUserSetting) As Boolean
+            'オブジェクトのセット
+            Dim Info As CAuthUserSetting = objInfo
+
+            ' Strings are compared exactly, including case. A Nothing field on this side, or a
+            ' Nothing argument, throws NullReferenceException. This is an overload, not an
+            ' override of Object.Equals, so generic collections and Contains still compare
+            ' references.
+            If Not AuthNo.Equals(Info.AuthNo) Then Return False
+            If Not UserType.Equals(Info.UserType) Then Return False
+            If Not Address.Equals(Info.Address) Then Return False
+            If Not UserName.Equals(Info.UserName) Then Return False
+            If Not OverWritePassword.Equals(Info.OverWritePassword) Then Return False
+            If Not Password.Equals(Info.Password) Then Return False
+            If Not TargetTrackType.Equals(Info.TargetTrackType) Then Return False
+            If Not TrackID.Equals(Info.TrackID) Then Return False
+            If Not TrackName.Equals(Info.TrackName) Then Return False
+            If Not FunctionLimit.Equals(Info.FunctionLimit) Then Return False
+            If Not TotalPrint.Equals(Info.TotalPrint) Then Return False
+            ' CBwPrint and CColorPrint compare their flag texts without regard to case, so "True"
+            ' and "true" count as the same here.
+            If Not BwPrint.Equals(Info.BwPrint) Then Return False
+            If Not ColorPrint.Equals(Info.ColorPrint) Then Return False
+            If Not ColorSend.Equals(Info.ColorSend) Then Return False
+            If Not CardAuthData.Equals(Info.CardAuthData) Then Return False
+            If Not BiometricAuthData.Equals(Info.BiometricAuthData) Then Return False
+            If Not BiometricAuthData2.Equals(Info.BiometricAuthData2) Then Return False
+            If Not NumberOfBox.Equals(Info.NumberOfBox) Then Return False
+            If Not BoxNumberLimit.Equals(Info.BoxNumberLimit) Then Return False
+            If Not ReferLicence.Equals(Info.ReferLicence) Then Return False
+            If Not ServerName.Equals(Info.ServerName) Then Return False
+            If Not SynchronizedTrack.Equals(Info.SynchronizedTrack) Then Return False
+            If Not IconID.Equals(Info.IconID) Then Return False
+            If Not AccountStop.Equals(Info.AccountStop) Then Return False
+            If Not BoxOperation.Equals(Info.BoxOperation) Then Return False
+            If Not CopyCustomPattern.Equals(Info.CopyCustomPattern) Then Return False
+            If Not ScanCustomPattern.Equals(Info.ScanCustomPattern) Then Return False
+            Return True
+        End Function
+
+        ''' <summary>
+        ''' アカウントストップをチェックする
+        ''' </summary>
+        <System.Xml.Serialization.XmlIgnore()> _
+        Public Property IsAccountStop() As Boolean
+            Get
+                ' Reading this property writes "Off" back into an empty or Nothing AccountStop.
+                ' After a read, the serialised value is "Off", not empty.
+                If (Me.myAccountStop Is Nothing) OrElse (Me.myAccountStop.Length = 0) Then
+                    Me.myAccountStop = CAuthUserSetting.FUNC_OFF
+                End If
+                ' Only "On" in any case means stopped. Every other text reads as not stopped.
+                If Me.myAccountStop.ToUpper.Equals(CAuthUserSetting.FUNC_ON.ToUpper) Then
+                    Return True
+                Else
+                    Return False
+                End If
+            End Get
+            Set(ByVal Value As Boolean)
+                If Value Then
+                    Me.myAccountStop = CAuthUserSetting.FUNC_ON
+                Else
+                    Me.myAccountStop = CAuthUserSetting.FUNC_OFF
+                End If
+            End Set
+        End Property
+        ''' <summary>
+        ''' 表示用認証番号の取得(4桁固定・0パディング)
         ''' </summary>
         <System.Xml.Serialization.XmlIgnore()> _
         Public ReadOnly Property DispAuthNo() As String
             Get
-                ' Non-numeric values, including empty or Nothing, display as an empty string.
-                If IsNumeric(myAuthNo) = False Then
-                    Return ""
-                Else
-                    ' Left-pads to four characters: "7" becomes "0007". "12345" stays unchanged
-                    ' because PadLeft never truncates.
+                ' 番号として正しければ返す
+                If IsNumeric(Me.myAuthNo) Then
+                    ' Example: "12" gives "0012". A number longer than four digits is kept whole,
+                    ' not cut. Text that is not numeric, including empty, gives "".
                     Return myAuthNo.PadLeft(LENGTH_NUMBER, "0"c)
+                Else
+                    Return ""
                 End If
             End Get
         End Property
 
+        <System.Xml.Serialization.XmlIgnore()> _
+        Public Property IsSynchronizedTrack() As Boolean
+            Get
+                ' Like IsAccountStop, reading this replaces an empty or Nothing value with "Off"
+                ' in the stored field.
+                If (mySynchronizedTrack Is Nothing) OrElse (mySynchronizedTrack.Length = 0) Then
+                    mySynchronizedTrack = CAuthUserSetting.FUNC_OFF
+                End If
+                If mySynchronizedTrack.ToUpper.Equals(CAuthUserSetting.FUNC_ON.ToUpper) Then
+                    Return True
+                Else
+                    Return False
+                End If
+            End Get
+            Set(ByVal value As Boolean)
+                If value Then
+                    mySynchronizedTrack = CAuthUserSetting.FUNC_ON
+                Else
+                    mySynchronizedTrack = CAuthUserSetting.FUNC_OFF
+                End If
+            End Set
+        End Property
+
         ''' <summary>
-        ''' Resets in place. Nested objects keep their identity and are reset through their own
-        ''' SetDefault, so any holder of a reference sees the change. OverWritePassword and
-        ''' TargetTrackType keep their current values.
+        ''' デフォルトにセット
         ''' </summary>
         Public Sub SetDefault()
-            Me.myAuthNo = ""
-            Me.myUserType = "User"
-            Me.myAddress = ""
-            Me.myUserName = ""
-            Me.myPassword = ""
-            Me.myTrackID = ""
-            Me.myTrackName = ""
-            ' Throws if any nested object was set to Nothing.
-            Me.myFunctionLimit.SetDefault()
-            Me.myTotalPrint.SetDefault()
-            Me.myBwPrint.SetDefault()
-            Me.myColorPrint.SetDefault()
-            Me.myColorSend.SetDefault()
-            Me.myCardAuthData = AUTHDATA_NOEXIST
-            Me.myBiometricAuthData = AUTHDATA_NOEXIST
-            Me.myBoxNumberLimit.SetDefault()
-            Me.myReferLicence.SetDefault()
-            Me.myServerName = ""
-            Me.myIconID = "1"
-
+            ' Nested objects are reset in place, not replaced, so references to them held
+            ' elsewhere still point at this record's data.
+            myAuthNo = ""
+            myUserType = "User"
+            myAddress = ""
+            myUserName = ""
+            myPassword = ""
+            myTrackID = ""
+            myTrackName = ""
+            myFunctionLimit.SetDefault()
+            myTotalPrint.SetDefault()
+            myBwPrint.SetDefault()
+            myColorPrint.SetDefault()
+            myColorSend.SetDefault()
+            myCardAuthData = "NoExist"
+            myBiometricAuthData = "NoExist"
+            myBiometricAuthData2 = "NoExist"
+            myBoxNumberLimit.SetDefault()
+            myReferLicence.SetDefault()
+            myServerName = ""      'BT-816
+            mySynchronizedTrack = CAuthUserSetting.FUNC_OFF
+            myIconID = "1"
+            myAccountStop = CAuthUserSetting.FUNC_OFF
+            myNumberOfBox = "0"
+            myBoxOperation = "Public"
         End Sub
+
+        ''' <summary>
+        ''' A restriction added later must go into both the AllEnable and the AllDisable condition,
+        ''' or it will not affect the result.
+        ''' </summary>
+        Public Function GetFunctionLimitTriStatus() As LimitTryStatus
+            With Me
+                ' AllEnable needs all twelve settings at full: the five Enable...2 values "All",
+                ' manual address input "On", and the six flags True. In VB, a Nothing string
+                ' compares like "" here, which gives PartlyDisable rather than an exception.
+                If .FunctionLimit.EnablePrint2 = "All" AndAlso _
+                        .FunctionLimit.EnablePrintSend2 = "All" AndAlso _
+                        .FunctionLimit.EnableScan2 = "All" AndAlso _
+                        .FunctionLimit.EnableCopy2 = "All" AndAlso _
+                        .FunctionLimit.EnableFaxSend2 = "All" AndAlso _
+                        .FunctionLimit.IsEnableBox = True AndAlso _
+                        .FunctionLimit.IsEnableScanToUsb = True AndAlso _
+                        .FunctionLimit.EnableAddressManualInput = CAuthUserSetting.FUNC_ON AndAlso _
+                        .FunctionLimit.IsEnableWebBrowser = True AndAlso _
+                        .FunctionLimit.IsEnableAuthDevice = True AndAlso _
+                        .FunctionLimit.IsEnableMobilePrint = True AndAlso _
+                        .FunctionLimit.IsEnableUsbRead = True Then
+                    Return CAuthUserSetting.LimitTryStatus.AllEnable
+                ' For the disabled case, the five Enable...2 values must be "Off", not "All". Any
+                ' other text, such as a partial setting, falls through to PartlyDisable.
+                ElseIf .FunctionLimit.EnablePrint2 = CAuthUserSetting.FUNC_OFF AndAlso _
+                    .FunctionLimit.EnablePrintSend2 = CAuthUserSetting.FUNC_OFF AndAlso _
+                    .FunctionLimit.EnableScan2 = CAuthUserSetting.FUNC_OFF AndAlso _
+                    .FunctionLimit.EnableCopy2 = CAuthUserSetting.FUNC_OFF AndAlso _
+                    .FunctionLimit.EnableFaxSend2 = CAuthUserSetting.FUNC_OFF AndAlso _
+                    .FunctionLimit.IsEnableBox = False AndAlso _
+                    .FunctionLimit.IsEnableScanToUsb = False AndAlso _
+                    .FunctionLimit.EnableAddressManualInput = CAuthUserSetting.FUNC_OFF AndAlso _
+                    .FunctionLimit.IsEnableWebBrowser = False AndAlso _
+                    .FunctionLimit.IsEnableAuthDevice = False AndAlso _
+                    .FunctionLimit.IsEnableMobilePrint = False AndAlso _
+                    .FunctionLimit.IsEnableUsbRead = False Then
+                    Return CAuthUserSetting.LimitTryStatus.AllDisable
+                Else
+                    Return CAuthUserSetting.LimitTryStatus.PartlyDisable
+                End If
+            End With
+        End Function
+#End Region
+
     End Class
 End Namespace

@@ -7,7 +7,7 @@ Namespace UserAuth.Parameter
     ''' Trackが保持する情報
     ''' </summary>
     ''' <remarks></remarks>
-    <XmlType(Namespace:="DataObjectV515s.Device.UserAuth.Parameter")> _
+    <XmlType(TypeName:="Track")> _
     Public Class CTrackSetting
 
         ''' <summary>

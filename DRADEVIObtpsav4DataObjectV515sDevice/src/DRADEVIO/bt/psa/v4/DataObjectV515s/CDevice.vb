@@ -20,6 +20,10 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV515s
         Private myDeviceDataB01 As CDeviceData
         Private myDeviceDataB02 As CDeviceData
 
+        Private myAdminDeviceInfo As CDeviceAdminInfo
+        Private myDeviceVersionInf As CDeviceVersionInf
+        Private myConstraintsDataList As CConstraintsDataList
+
         Public Property ModelName() As String Implements IDevice.ModelName
             Get
                 Return myModelName
@@ -107,6 +111,33 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV515s
             End Set
         End Property
 
+        Public Property AdminDeviceInfo() As CDeviceAdminInfo
+            Get
+                Return myAdminDeviceInfo
+            End Get
+            Set(ByVal Value As CDeviceAdminInfo)
+                myAdminDeviceInfo = Value
+            End Set
+        End Property
+
+        Public Property DeviceVersionInf() As CDeviceVersionInf
+            Get
+                Return myDeviceVersionInf
+            End Get
+            Set(ByVal Value As CDeviceVersionInf)
+                myDeviceVersionInf = Value
+            End Set
+        End Property
+
+        Public Property ConstraintsDataList() As CConstraintsDataList
+            Get
+                Return myConstraintsDataList
+            End Get
+            Set(ByVal Value As CConstraintsDataList)
+                myConstraintsDataList = Value
+            End Set
+        End Property
+
         Public Sub New()
 
             myModelName = ""
@@ -119,6 +150,10 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV515s
             myDeviceData = New CDeviceData
             myDeviceDataB01 = New CDeviceData
             myDeviceDataB02 = New CDeviceData
+
+            myAdminDeviceInfo = New CDeviceAdminInfo
+            myDeviceVersionInf = New CDeviceVersionInf
+            myConstraintsDataList = New CConstraintsDataList
 
         End Sub
 
@@ -145,6 +180,10 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV515s
                 .DeviceData = DeviceData.Copy
                 .DeviceDataB01 = DeviceDataB01.Copy
                 .DeviceDataB02 = DeviceDataB02.Copy
+
+                .AdminDeviceInfo = AdminDeviceInfo.Copy
+                .DeviceVersionInf = DeviceVersionInf.Copy
+                .ConstraintsDataList = ConstraintsDataList.Copy
 
             End With
 
@@ -174,10 +213,101 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV515s
                 If DeviceDataB01.Equals(.DeviceDataB01) = False Then Return (False)
                 If DeviceDataB02.Equals(.DeviceDataB02) = False Then Return (False)
 
+                If AdminDeviceInfo.Equals(.AdminDeviceInfo) = False Then Return (False)
+                If DeviceVersionInf.Equals(.DeviceVersionInf) = False Then Return (False)
+                If ConstraintsDataList.Equals(.ConstraintsDataList) = False Then Return (False)
+
             End With
 
             Return (True)
 
+        End Function
+
+        '***************************************************************
+        ' He know What Market he is in
+        '***************************************************************
+        Public Function WhatIsMyMarketArea() As CEnumDefine.MarketAreaType
+            ' Only DeviceData is read here, not B01 or B02. The match is exact and case-sensitive,
+            ' and any other text, including "", counts as NorthAmerica.
+            Dim tStr As String = Me.myDeviceData.DeviceAdminSetting.DeviceDetailInfo.DeviceGeneralInfo.MarketArea
+
+            Select Case tStr
+                Case "Japan" : Return CEnumDefine.MarketAreaType.Japan
+                Case "NorthAmerica" : Return CEnumDefine.MarketAreaType.NorthAmerica
+                Case "Europe" : Return CEnumDefine.MarketAreaType.Europe
+                Case Else : Return CEnumDefine.MarketAreaType.NorthAmerica
+            End Select
+            'call defult NorthAmercia
+
+        End Function
+        Public Function WhatIsMyFoolsCap() As CEnumDefine.FoolsCapType
+
+            ' Exact, case-sensitive match. Any other value, including "", gives Fls1.
+            Dim tStr As String = Me.myDeviceData.DeviceAdminSetting. _
+                                DeviceDetailInfo.DeviceGeneralInfo.Fls
+
+            '''''Select type roop up 
+
+            Select Case tStr
+                Case "Fls1" : Return CEnumDefine.FoolsCapType.Fls1
+                Case "Fls2" : Return CEnumDefine.FoolsCapType.Fls2
+                Case "Fls3" : Return CEnumDefine.FoolsCapType.Fls3
+                Case "Fls4" : Return CEnumDefine.FoolsCapType.Fls4
+                Case "Fls5" : Return CEnumDefine.FoolsCapType.Fls5
+                Case "Fls6" : Return CEnumDefine.FoolsCapType.Fls6
+                Case Else : Return CEnumDefine.FoolsCapType.Fls1
+            End Select
+
+        End Function
+
+        ''' <summary>
+        ''' This table must stay in ascending order for FaxMarketArea_BSearch. Any entry added or
+        ''' moved also shifts the enum value that WhatIsMyFaxMarketArea returns for every later
+        ''' code.
+        ''' </summary>
+        Private FaxMarketAreaTbl As String() = New String() _
+                                            {"AR", "AT", "AU", "BE", "BR", _
+                                              "CA", "CH", "CN", "DE", "DK", _
+                                              "ES", "EU", "FI", "FR", "GB", _
+                                              "HK", "IE", "IT", "JP", "KR", _
+                                              "MY", "NL", "NO", "NZ", "OT", _
+                                              "PL", "PT", "SA", "SE", "SG", _
+                                              "TW", "US", "ZA"}
+        Private Function FaxMarketArea_BSearch(ByVal key As String) As Integer
+            Dim index As Integer
+            Dim I1 As Integer = 0, I2 As Integer = FaxMarketAreaTbl.Length - 1
+
+            If key Is Nothing OrElse key = "" Then Return -1
+
+            Do While I1 <= I2
+                ' "/" divides as Double and the result is rounded half to even on assignment. For
+                ' example (17 + 32) / 2 = 24.5 gives 24. The index always stays between I1 and I2,
+                ' so the loop still narrows.
+                index = (I1 + I2) / 2
+                ' String.Compare here uses the current culture and is case-sensitive, so a
+                ' lower-case key such as "jp" is not found.
+                Select Case String.Compare(key, FaxMarketAreaTbl(index))
+                    Case 0
+                        Return index
+                    Case Is > 0
+                        I1 = index + 1
+                    Case Else
+                        I2 = index - 1
+                End Select
+            Loop
+            Return -1
+        End Function
+        Public Function WhatIsMyFaxMarketArea() As CEnumDefine.FaxMarketAreaType
+            With myDeviceData.DeviceAdminSetting.DeviceDetailInfo.DeviceGeneralInfo
+                ' An empty, Nothing or unknown code gives -1 and falls through to JP.
+                Dim tmp As Integer = FaxMarketArea_BSearch(.FaxMarketArea)
+                ' The table index is cast straight to the enum, so position i becomes enum value
+                ' i. For example "JP" at index 18 gives value 18 and "ZA" at index 32 gives value
+                ' 32.
+                If tmp <> -1 Then Return CType(tmp, CEnumDefine.FaxMarketAreaType)
+            End With
+
+            Return CEnumDefine.FaxMarketAreaType.JP
         End Function
 
         '===================================================================================
