@@ -2,7 +2,7 @@ Imports AppOption = DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
 
 Namespace V515stoV20
     ''' <summary>
-    ''' V5.15s to V2.0: the device's identity directly, its data through V5.0 and V3.0 (part 053's V50toV30, then V30toV20).
+    ''' V5.15s to V2.0: the device's identity directly, and its data through V5.0 (part 053's V50toV20, a default CAppOption).
     ''' </summary>
     Public Class CConvertDevice
 
@@ -11,7 +11,7 @@ Namespace V515stoV20
         End Function
 
         Public Shared Function DataDataToV20(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.CDeviceData) As DRADEVIO.bt.psa.v2.DataObject.Device.CDeviceData
-            Return V30toV20.CConvertDevice.DataDataToV20(DRADEVIO.bt.psa.v4.DataConvertV50.UnityToUnity.V50toV30.CConvertDevice.DataDataToV30(V515stoV50.CConvertDevice.DataDataToV50(source), New AppOption.CAppOption))
+            Return DRADEVIO.bt.psa.v4.DataConvertV50.UnityToUnity.V50toV20.CConvertDevice.DataDataToV20(V515stoV50.CConvertDevice.DataDataToV50(source), New AppOption.CAppOption)
         End Function
 
     End Class
