@@ -7,7 +7,6 @@ Namespace My.Resources
     
     Friend Module Resources
         
-        Private resourceCulture As Global.System.Globalization.CultureInfo
         
         '''<summary>
         '''  {0} に類似したローカライズされた文字列を検索します。

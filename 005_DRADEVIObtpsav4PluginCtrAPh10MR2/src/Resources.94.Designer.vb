@@ -5,7 +5,6 @@ Namespace My.Resources
 
     Friend Module Resources
 
-        Private resourceCulture As Global.System.Globalization.CultureInfo
 
         Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrAPh10MR2Plugin_GUI_Setting_Address_UserControl_UCtlSelectDial_MenuItem_2() As String
             Get

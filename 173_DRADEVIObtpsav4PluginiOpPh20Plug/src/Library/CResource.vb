@@ -1,4 +1,4 @@
-' Plug-ins 171, 169, 174 and 176 compile this file too, with ICARUSPH10PLUGIN, GSMIOPPH10PLUGIN, IT5PH33PLUGIN or IT5PH42PLUGIN defined.
+' Plug-ins 171, 169, 174, 176, 005 and 008 compile this file too, with ICARUSPH10PLUGIN, GSMIOPPH10PLUGIN, IT5PH33PLUGIN, IT5PH42PLUGIN, CTRAPH10MR2PLUGIN or CTRSPH10MR2PLUGIN defined.
 Imports System.IO
 
 Namespace Library
@@ -22,6 +22,10 @@ Namespace Library
         Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin."
 #ElseIf IT5PH33PLUGIN Then
         Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin."
+#ElseIf CTRAPH10MR2PLUGIN Then
+        Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.Plugin.CtrAPh10MR2Plugin."
+#ElseIf CTRSPH10MR2PLUGIN Then
+        Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.Plugin.CtrSPh10MR2Plugin."
 #Else
         Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin."
 #End If
