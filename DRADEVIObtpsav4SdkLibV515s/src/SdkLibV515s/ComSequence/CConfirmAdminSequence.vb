@@ -91,7 +91,31 @@ Namespace SdkLibV515s.ComSequence
         ''' Me.m_DeviceManagementInfo to reach the field.
         ''' </summary>
         Public Overloads Function ConfirmAdmin(ByVal m_DeviceManagementInfo As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo) As Boolean
-
+            ' SdkLibV345's check: connect with the administrator password, log in, log out.
+            MyBase.m_LastError = ESDKLIBERROR.NO_ERROR
+            Try
+                ' 装置に接続(管理者パスワードで接続確認)
+                If Not MyBase.Connect(m_DeviceManagementInfo) Then
+                    MyBase.m_LastError = ESDKLIBERROR.CONNECT
+                    Return False
+                End If
+                ' 管理者ログイン
+                If Not MyBase.Login() Then
+                    MyBase.m_LastError = ESDKLIBERROR.LOGIN
+                    Return False
+                End If
+                Return True
+            Catch ex As Exception
+                MyBase.m_LastError = ESDKLIBERROR.UNKNOWN
+                Return False
+            Finally
+                ' ログアウトしてログを閉じる
+                Try
+                    If Not String.IsNullOrEmpty(MyBase.m_AuthKey) Then MyBase.Logout()
+                    MyBase.myLogger.Close()
+                Catch ex As Exception
+                End Try
+            End Try
         End Function
 
 #End Region

@@ -68,10 +68,11 @@ Namespace SdkLibV515s.ComSequence
 
             ' Entries are added in the same order as in the source.
             For i As Integer = 0 To sourceList.Count - 1
+                ' The program's functions that V5.15s's backup does not know are not kept (as SdkLibV34's).
+                If Not [Enum].IsDefined(GetType(BackupV515s.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList(i).FunctionKind.ToString) Then Continue For
                 item = New BackupV515s.MfpData.DeviceManagement.CAccessPermission
                 ' Values are mapped by member name, not by number, so v2 Box becomes V50 Box even
-                ' if the two enums number it differently. A name missing from the V50 enum makes
-                ' Enum.Parse throw ArgumentException, which stops the whole conversion.
+                ' if the two enums number it differently.
                 item.FunctionKind = CType([Enum].Parse(GetType(BackupV515s.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList(i).FunctionKind.ToString), BackupV515s.MfpData.DeviceManagement.CEnumDefine.EFunction)
                 item.HavePermission = sourceList(i).HavePermission
                 result.Add(item)
@@ -94,6 +95,7 @@ Namespace SdkLibV515s.ComSequence
             Dim item As BackupV515s.MfpData.DeviceManagement.CLoadConfig
 
             For i As Integer = 0 To sourceList.Count - 1
+                If Not [Enum].IsDefined(GetType(BackupV515s.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList.Item(i).FunctionKind.ToString) Then Continue For
                 item = New BackupV515s.MfpData.DeviceManagement.CLoadConfig
                 ' This uses the same name-based mapping as the permission list. FunctionKind and
                 ' LoadOption names must both exist in the V50 enums.

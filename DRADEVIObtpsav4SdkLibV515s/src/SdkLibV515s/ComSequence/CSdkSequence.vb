@@ -310,9 +310,9 @@ Namespace SdkLibV515s.ComSequence
                 End If
             End Get
             Set(ByVal value As Integer)
-                ' Writes through the Fault property, so a fault object has to exist before this
-                ' setter is used.
-                Fault.faultcode = CStr(value)
+                ' Written only when a fault is held (as SdkLibV345's): the bulk-copy task resets it
+                ' before any request.
+                If m_Fault IsNot Nothing Then m_Fault.faultcode = CStr(value)
             End Set
         End Property
 
