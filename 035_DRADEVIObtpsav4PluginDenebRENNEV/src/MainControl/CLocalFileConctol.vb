@@ -98,6 +98,75 @@ Namespace MainControl
                 Return common.MfpDataList(0).IntegratedMfpData.Device
             End If
         End Function
+
+        ''' <summary>
+        ''' A new local file's device: the management info's identity, the address book's, groups' and
+        ''' program keys' empty slots, device authentication with account tracks, and the scan
+        ''' contents and subjects, as a device out of the box holds them.
+        ''' </summary>
+        Private Shared Function createNewDeviceData(ByVal _DeviceManagementInfo As DeviceManagement.CDeviceManagementInfo, ByVal _HelpFolderPath As String) As CDevice
+            Dim retData As New CDevice
+
+            With retData
+                .HostAddress = _DeviceManagementInfo.HostAddress
+                .MacAddress = _DeviceManagementInfo.MacAddress
+                .SysName = _DeviceManagementInfo.SysName
+                .FWVersion = _DeviceManagementInfo.FWVersion
+                .DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.DeviceGeneralInfo.MarketArea = _DeviceManagementInfo.MarketArea
+                .SysObjectId = _DeviceManagementInfo.SysObjectId
+                .ModelName = _DeviceManagementInfo.ModelName
+                With .DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo
+                    .SupportFunction.CopyInfo = Boolean.TrueString
+                    .SupportFunction.Fax = Boolean.TrueString
+                    .SupportFunction.Print = Boolean.TrueString
+                    .SupportFunction.Scan = Boolean.TrueString
+                    .LoadingOption.Hdd.Installed = Boolean.TrueString
+                End With
+                .DeviceDataB02.Authentication.AuthCapability.MaxEntry = "1000"
+                .DeviceDataB02.Address.AbbrConfiguration.MaxValue = "2000"
+                .DeviceDataB02.Address.GroupAbbrConfiguration.MaxValue = "100"
+                .DeviceDataB02.Address.ProgramKeyConfiguration.MaxValue = "400"
+            End With
+
+            With retData.DeviceDataB02.Address
+                For Count As Integer = 1 To 2000
+                    Dim address As New Device.Address.CAbbr
+                    address.AbbrNo = Count.ToString("D3")
+                    address.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    .AbbrCollection.Add(address)
+                Next
+                For Count As Integer = 1 To 100
+                    Dim groupaddress As New Device.Address.CGroupAbbr
+                    groupaddress.GroupAbbrNo = Count.ToString("D3")
+                    groupaddress.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    .GroupAbbrCollection.Add(groupaddress)
+                Next
+                For Count As Integer = 1 To 400
+                    Dim programkey As New Device.Address.CProgramKey
+                    programkey.KeyNo = Count.ToString("D3")
+                    programkey.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    .ProgramKeyCollection.Add(programkey)
+                Next
+            End With
+
+            With retData.DeviceDataB02.Authentication.AuthSetting
+                .AuthMode.AuthType = "Device"
+                .TrackMode.TrackType = "AccountPassword"
+            End With
+
+            With retData.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan
+                For Count As Integer = 1 To 10
+                    Dim contentSetting As New Device.AdminSetting.Permanent.Parameter.CContentSetting
+                    contentSetting.ContentNo = Count.ToString
+                    .ContentSettingList.Add(contentSetting)
+                    Dim subjectSetting As New Device.AdminSetting.Permanent.Parameter.CSubjectSetting
+                    subjectSetting.SubjectNo = Count.ToString
+                    .SubjectSettingList.Add(subjectSetting)
+                Next
+            End With
+
+            Return retData
+        End Function
     End Class
 
 End Namespace

@@ -729,9 +729,9 @@ Namespace Utility
                     ' phone number is moved into FaxMode before the IP address fax number is
                     ' cleared, and the target model is recorded.
                     objAbbr.SendConfiguration.AddressInfo.SendMode = DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.SendModeType.Fax.ToString
-                    objAbbr.SendConfiguration.AddressInfo.FaxMode.PhoneNumber = objAbbr.SendConfiguration.AddressInfo.IPAddressFaxMode.PhoneNumber
-                    objAbbr.SendConfiguration.AddressInfo.IPAddressFaxMode.PhoneNumber = ""
-                    objAbbr.IPAddressFaxConfiguration.IPAddressFaxMode.Model = _TargetModel.ToString
+                    objAbbr.SendConfiguration.AddressInfo.FaxMode.PhoneNumber = objAbbr.SendConfiguration.AddressInfo.IPAddressFaxMode.Host
+                    objAbbr.SendConfiguration.AddressInfo.IPAddressFaxMode.Host = ""
+                    objAbbr.FaxConfiguration.NetworkFaxMode.Model = _TargetModel.ToString
                 Next
             End If
         End Sub

@@ -881,6 +881,11 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV71
             P1_Performance_With_Hdd      'Performance_With_Hdd     ※従来装置のModelNameはFCL1000まで Performanceは未存在の形式のため
             Complete
             Undetermine
+            ' The models plug-in 035's scan and fax lists tell apart; GetMyModelType gives none of
+            ' them, since the device data does not name them.
+            bizhub_4021_CCD
+            bizhub_3601_CCD
+            Iq500
         End Enum
 
         ''' <summary>
