@@ -39,57 +39,57 @@ Namespace Utility
 
                 xmlNode = xmldoc.SelectSingleNode("//DateTime/Time/Year")
                 If Not xmlNode Is Nothing Then
-                    SystemPermanentSetting.ComDateTime.Year = xmlNode.Value
+                    SystemPermanentSetting.ComDateTime.Year = xmlNode.InnerText
                 End If
 
                 xmlNode = xmldoc.SelectSingleNode("//DateTime/Time/Month")
                 If Not xmlNode Is Nothing Then
-                    SystemPermanentSetting.ComDateTime.Month = xmlNode.Value
+                    SystemPermanentSetting.ComDateTime.Month = xmlNode.InnerText
                 End If
 
                 xmlNode = xmldoc.SelectSingleNode("//DateTime/Time/Day")
                 If Not xmlNode Is Nothing Then
-                    SystemPermanentSetting.ComDateTime.Day = xmlNode.Value
+                    SystemPermanentSetting.ComDateTime.Day = xmlNode.InnerText
                 End If
 
                 xmlNode = xmldoc.SelectSingleNode("//DateTime/Time/Hour")
                 If Not xmlNode Is Nothing Then
-                    SystemPermanentSetting.ComDateTime.Hour = xmlNode.Value
+                    SystemPermanentSetting.ComDateTime.Hour = xmlNode.InnerText
                 End If
 
                 xmlNode = xmldoc.SelectSingleNode("//DateTime/Time/Minute")
                 If Not xmlNode Is Nothing Then
-                    SystemPermanentSetting.ComDateTime.Minute = xmlNode.Value
+                    SystemPermanentSetting.ComDateTime.Minute = xmlNode.InnerText
                 End If
 
                 xmlNode = xmldoc.SelectSingleNode("//DateTime/Time/TimeZone2/Enable")
                 If Not xmlNode Is Nothing Then
-                    SystemPermanentSetting.ComDateTime.TimeZone2.Enable = xmlNode.Value
+                    SystemPermanentSetting.ComDateTime.TimeZone2.Enable = xmlNode.InnerText
                 End If
 
                 xmlNode = xmldoc.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection")
                 If Not xmlNode Is Nothing Then
-                    SystemPermanentSetting.ComDateTime.TimeZone2.GmtDirection = xmlNode.Value
+                    SystemPermanentSetting.ComDateTime.TimeZone2.GmtDirection = xmlNode.InnerText
                 End If
 
                 xmlNode = xmldoc.SelectSingleNode("//DateTime/Time/TimeZone2/Hour")
                 If Not xmlNode Is Nothing Then
-                    SystemPermanentSetting.ComDateTime.TimeZone2.Hour = xmlNode.Value
+                    SystemPermanentSetting.ComDateTime.TimeZone2.Hour = xmlNode.InnerText
                 End If
 
                 xmlNode = xmldoc.SelectSingleNode("//DateTime/Time/TimeZone2/Minute")
                 If Not xmlNode Is Nothing Then
-                    SystemPermanentSetting.ComDateTime.TimeZone2.Minute = xmlNode.Value
+                    SystemPermanentSetting.ComDateTime.TimeZone2.Minute = xmlNode.InnerText
                 End If
 
                 xmlNode = xmldoc.SelectSingleNode("//DateTime/SummerTime/Enable")
                 If Not xmlNode Is Nothing Then
-                    SystemPermanentSetting.SummerTime.Enable = xmlNode.Value
+                    SystemPermanentSetting.SummerTime.Enable = xmlNode.InnerText
                 End If
 
                 xmlNode = xmldoc.SelectSingleNode("//DateTime/SummerTime/Value")
                 If Not xmlNode Is Nothing Then
-                    SystemPermanentSetting.SummerTime.Value = xmlNode.Value
+                    SystemPermanentSetting.SummerTime.Value = xmlNode.InnerText
                 End If
 
                 Return True

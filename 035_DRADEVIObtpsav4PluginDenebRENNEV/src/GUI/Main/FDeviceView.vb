@@ -130,10 +130,10 @@ Namespace GUI.Main
                     parent.Nodes.Add(node)
                 End If
             Next
-            ' Roots without a child that has a window are dropped.
+            ' Roots without a child that has a window are dropped from the tree; CParameterInfo
+            ' still keeps their nodes (UpdateAdminTree reads the admin root's).
             For Each root As TreeNode In tvwFunction.Nodes.Cast(Of TreeNode).ToList()
                 If root.Nodes.Count = 0 AndAlso Not HasView(CType(root.Tag, NodeType)) Then
-                    m_ParameterInfo.FunctionNodeArray(Array.IndexOf(m_ParameterInfo.FunctionValueArray, root.Tag)) = Nothing
                     root.Remove()
                 End If
             Next
