@@ -62,10 +62,10 @@ Namespace MainControl
             Dim sourceItem As BackupData.DeviceManagement.CAccessPermission
             For index As Integer = 0 To sourceList.Count - 1
                 sourceItem = New BackupData.DeviceManagement.CAccessPermission()
-                ' Enum values are mapped by member name, not by number. A v2 name with no
-                ' same-named backup member makes Enum.Parse throw ArgumentException and the whole
-                ' conversion fails. An undefined v2 value prints as digits and parses as that
-                ' number.
+                ' Enum values are mapped by member name, not by number. The file keeps only the
+                ' functions the backup's EFunction defines; the program's other functions are left
+                ' out.
+                If Not [Enum].IsDefined(GetType(BackupData.DeviceManagement.CEnumDefine.EFunction), sourceList(index).FunctionKind.ToString()) Then Continue For
                 sourceItem.FunctionKind = CType([Enum].Parse(GetType(BackupData.DeviceManagement.CEnumDefine.EFunction),
                                                              sourceList(index).FunctionKind.ToString()),
                                                 BackupData.DeviceManagement.CEnumDefine.EFunction)
@@ -83,6 +83,7 @@ Namespace MainControl
             Dim sourceItem As BackupData.DeviceManagement.CLoadConfig
             For index As Integer = 0 To sourceList.Count - 1
                 sourceItem = New BackupData.DeviceManagement.CLoadConfig()
+                If Not [Enum].IsDefined(GetType(BackupData.DeviceManagement.CEnumDefine.EFunction), sourceList(index).FunctionKind.ToString()) Then Continue For
                 sourceItem.FunctionKind = CType([Enum].Parse(GetType(BackupData.DeviceManagement.CEnumDefine.EFunction),
                                                              sourceList(index).FunctionKind.ToString()),
                                                 BackupData.DeviceManagement.CEnumDefine.EFunction)

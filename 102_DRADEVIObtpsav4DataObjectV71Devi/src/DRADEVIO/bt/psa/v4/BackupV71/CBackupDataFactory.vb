@@ -16,8 +16,8 @@ Public Class CBackupDataFactory
 
 #Region "Create Backup Date"
     ''' <summary>
-    ''' This also replaces DeviceData and DeviceDataB01 on the caller's device, not only on the
-    ''' stored copy. BackupDate is left at its default here.
+    ''' This also replaces DeviceData and DeviceDataB01 (and their VLAN pair) on the caller's device,
+    ''' not only on the stored copy. BackupDate is left at its default here.
     ''' </summary>
     Public Shared Function CreateBackupContainer(ByVal _DeviceManagementInfo As BackupV71.MfpData.DeviceManagement.CBackupDeviceManagementInfo, _
                                                     ByVal _Device As CDevice) As CCommonBackupContainer
@@ -27,6 +27,8 @@ Public Class CBackupDataFactory
 
         _Device.DeviceData = New CDeviceData
         _Device.DeviceDataB01 = New CDeviceData
+        _Device.DeviceDataVLAN = New CDeviceData
+        _Device.DeviceDataB01VLAN = New CDeviceData
         _CommonBackupContainer.MfpDataList.Add(New MfpData.MfpInfo(_DeviceManagementInfo, _Device.Copy))
 
         Return _CommonBackupContainer

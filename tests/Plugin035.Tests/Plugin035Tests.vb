@@ -1,0 +1,167 @@
+Imports PluginDefine = DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.Main
+
+''' <summary>
+''' Plug-in 035 as the program drives it (042's OpenDevice: the folders and the device's
+''' management info are set, ConfirmAdmin, then GetDeviceInfoForm, whose window loads the device
+''' when it is shown), against the stand-in device (stubs/OpenApiDevice) started in process with
+''' SdkLibV6x.Tests' device6x.xml, which answers as a V7.1 device.
+''' </summary>
+Public Class Plugin035Tests
+    Implements IDisposable
+
+    Private Const Password As String = "12345678"
+    Private Const CryptoKey As String = "plugin035-tests"
+    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "Plugin035Tests" & Guid.NewGuid().ToString("N"))
+    Private m_Device As OpenApiDevice.DeviceServer
+    Private ReadOnly m_Views As New List(Of Form)
+
+    Public Sub New()
+        Directory.CreateDirectory(m_Folder)
+        m_Device = New OpenApiDevice.DeviceServer(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device6x.xml"))
+        m_Device.Start(0)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each view As Form In m_Views
+            view.Dispose()
+        Next
+        m_Device.Stop()
+        Directory.Delete(m_Folder, True)
+    End Sub
+
+    ''' <summary>The plug-in set up as the program sets it up for a device it opens.</summary>
+    Private Function NewPlugin(Optional ByVal localFileName As String = Nothing) As CDenebRENNEVOPh10Plugin
+        Dim plugin As New CDenebRENNEVOPh10Plugin With {.DataFolderPath = m_Folder & Path.DirectorySeparatorChar, .LogFolderPath = m_Folder, .HelpFolderPath = m_Folder, .CryptoKey = CryptoKey, .MessageBoxTitle = "Plugin035Tests"}
+        Dim dmi As New CDeviceManagementInfo With {.HostAddress = "127.0.0.1:" & m_Device.Port, .RegisterName = "stand-in", .SysObjectId = "1.3.6.1.4.1.18334.1.1.1.2.1.193.2.1"}
+        ' As 042's device list gives it (CConverter.BeanToDeviceManagement): every function, loaded by default.
+        For Each func As PluginDefine.CEnumDefine.EFunction In [Enum].GetValues(GetType(PluginDefine.CEnumDefine.EFunction)).Cast(Of PluginDefine.CEnumDefine.EFunction).Distinct()
+            dmi.LoadConfigList.Add(New CLoadConfig(func) With {.CanOperate = plugin.CanOperateFunctionEx(func, dmi.SysObjectId) OrElse plugin.CanOperateFunction(func, dmi.SysObjectId)})
+            dmi.AccessPermissionList.Add(New CAccessPermission(func, True))
+        Next
+        If localFileName IsNot Nothing Then
+            dmi.IsLocalFileManagement = True
+            dmi.LocalFileName = localFileName
+        End If
+        plugin.TargetDeviceManagementInfo = dmi
+        Return plugin
+    End Function
+
+    ''' <summary>
+    ''' Opens the device as the program does after the admin check and shows its window, which
+    ''' loads the device; any dialog on the way is answered with its default button. (The password is
+    ''' set in the management info as a successful ConfirmAdmin leaves it.)
+    ''' </summary>
+    Private Function Open(ByVal plugin As CDenebRENNEVOPh10Plugin) As FDeviceView
+        plugin.TargetDeviceManagementInfo.AdminInfo.Password = Password
+        Dim view As FDeviceView = Assert.IsType(Of FDeviceView)(plugin.GetDeviceInfoForm())
+        m_Views.Add(view)
+        Answering(Sub()
+                      view.Show()
+                      Dim until As Date = Date.Now.AddSeconds(60)
+                      Do While view.TargetDevice Is Nothing AndAlso view.Visible AndAlso Date.Now < until
+                          Application.DoEvents()
+                      Loop
+                  End Sub, AddressOf TypePassword)
+        Assert.NotNull(view.TargetDevice)
+        Return view
+    End Function
+
+    ''' <summary>The first load asks for the administrator password, as a user types it.</summary>
+    Private Shared Sub TypePassword(ByVal dialog As Form)
+        For Each name As String In {"txtPassword_No", "txtPasswordConfirm_No"}
+            For Each box As Control In dialog.Controls.Find(name, True)
+                box.Text = Password
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action while a timer answers the modal dialog on top (the last one opened): answer(form)
+    ''' fills it in, then its default button is pressed. Returns the names of the dialogs answered.
+    ''' </summary>
+    Private Shared Function Answering(ByVal action As Action, Optional ByVal answer As Action(Of Form) = Nothing) As List(Of String)
+        Dim asked As New List(Of String)
+        Dim pressing As New HashSet(Of Form)
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim form As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not pressing.Contains(f))
+                                   If form IsNot Nothing AndAlso form.AcceptButton IsNot Nothing AndAlso form.Enabled Then
+                                       asked.Add(form.Name)
+                                       If answer IsNot Nothing Then answer(form)
+                                       form.BeginInvoke(New Action(Sub()
+                                                                       pressing.Add(form)
+                                                                       form.AcceptButton.PerformClick()
+                                                                       pressing.Remove(form)
+                                                                   End Sub))
+                                   End If
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Stop()
+            timer.Dispose()
+        End Try
+        Return asked
+    End Function
+
+    ''' <summary>The names of the entries the address book holds (a V7.1 load marks them Modified).</summary>
+    Private Shared Function Registered(ByVal abbrs As CAbbrCollection) As IEnumerable(Of String)
+        Return abbrs.Cast(Of CAbbr).Where(Function(a) a.EditFlag <> CEnumDefine.EEditFlag.NotRegistered).Select(Function(a) a.Name).ToList()
+    End Function
+
+    Private Shared Function UserNames(ByVal view As FDeviceView) As IEnumerable(Of String)
+        Return view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName).ToList()
+    End Function
+
+    <Fact>
+    Public Sub FirstLoadFillsTheDeviceDataWithTheAddressBookAndTheUsers()
+        Dim view As FDeviceView = Open(NewPlugin())
+
+        Assert.Equal({"Sales", "Support", "Accounts"}, Registered(view.TargetDevice.DeviceData.Address.AbbrCollection))
+        Assert.Equal({"alice", "bob"}, UserNames(view))
+    End Sub
+
+    <Fact>
+    Public Sub WrongAdminPasswordIsRefused()
+        Dim plugin As CDenebRENNEVOPh10Plugin = NewPlugin()
+        Dim confirmed As Boolean = True
+        Answering(Sub() confirmed = plugin.ConfirmAdmin("wrong", Nothing))
+        Assert.False(confirmed)
+        Answering(Sub() confirmed = plugin.ConfirmAdmin(Password, Nothing))
+        Assert.True(confirmed)
+    End Sub
+
+    <Fact>
+    Public Sub ChangedEntryWrittenIsOnTheDeviceWhenOpenedAgain()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim entry As CAbbr = view.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).First(Function(a) a.Name = "Support")
+        entry.Name = "Service desk"
+        entry.EditFlag = CEnumDefine.EEditFlag.Modified
+        view.SetMenuEnabled()
+        Answering(Sub() Assert.True(view.WriteDevice()))
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"Sales", "Service desk", "Accounts"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
+    End Sub
+
+    <Fact>
+    Public Sub LocalFileSavedAndOpenedAgainGivesTheSameData()
+        Dim plugin As CDenebRENNEVOPh10Plugin = NewPlugin()
+        Dim view As FDeviceView = Open(plugin)
+        Dim exported As String = Path.Combine(m_Folder, "exported.dat")
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, exported, CryptoKey))
+
+        Assert.True(plugin.SaveLocalFile(exported, CryptoKey, Path.Combine(m_Folder, "saved.dat"), CryptoKey))
+        Dim opened As FDeviceView = Open(NewPlugin("saved.dat"))
+        Assert.Equal({"Sales", "Support", "Accounts"}, Registered(opened.TargetDevice.DeviceData.Address.AbbrCollection))
+        Assert.Equal(UserNames(view), UserNames(opened))
+    End Sub
+
+End Class
