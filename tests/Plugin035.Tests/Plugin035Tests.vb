@@ -10,7 +10,7 @@ Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.Main
 ''' Plug-in 035 as the program drives it (042's OpenDevice: the folders and the device's
 ''' management info are set, ConfirmAdmin, then GetDeviceInfoForm, whose window loads the device
 ''' when it is shown), against the stand-in device (stubs/OpenApiDevice) started in process with
-''' SdkLibV6x.Tests' device6x.xml, which answers as a V7.1 device.
+''' device71.xml, a V7.1 device.
 ''' </summary>
 Public Class Plugin035Tests
     Implements IDisposable
@@ -23,7 +23,8 @@ Public Class Plugin035Tests
 
     Public Sub New()
         Directory.CreateDirectory(m_Folder)
-        m_Device = New OpenApiDevice.DeviceServer(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device6x.xml"))
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device71.xml"), Path.Combine(m_Folder, "device.xml"))
+        m_Device = New OpenApiDevice.DeviceServer(Path.Combine(m_Folder, "device.xml"))
         m_Device.Start(0)
     End Sub
 
@@ -120,12 +121,34 @@ Public Class Plugin035Tests
         Return view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName).ToList()
     End Function
 
+    Private Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
+        Return Assert.IsType(Of T)(Assert.Single(parent.Controls.Find(name, True)))
+    End Function
+
+    ''' <summary>Selects a node of the function tree by its node type and returns the window it shows.</summary>
+    Private Shared Function ShowFunction(ByVal view As FDeviceView, ByVal nodeType As CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType, ByVal viewName As String) As Form
+        Dim tree As TreeView = Find(Of TreeView)(view, "tvwFunction")
+        tree.SelectedNode = Assert.Single(Flatten(tree.Nodes), Function(n) nodeType.Equals(n.Tag))
+        Application.DoEvents()
+        Return Assert.Single(view.MdiChildren, Function(f) f.GetType().Name = viewName)
+    End Function
+
+    Private Shared Function Flatten(ByVal nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        Return nodes.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(Flatten(n.Nodes)))
+    End Function
+
     <Fact>
-    Public Sub FirstLoadFillsTheDeviceDataWithTheAddressBookAndTheUsers()
+    Public Sub FirstLoadFillsTheDeviceDataAndTheWindowShowsItsUsersAndTracks()
         Dim view As FDeviceView = Open(NewPlugin())
 
         Assert.Equal({"Sales", "Support", "Accounts"}, Registered(view.TargetDevice.DeviceData.Address.AbbrCollection))
         Assert.Equal({"alice", "bob"}, UserNames(view))
+        Dim userView As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Dim users As ListView = Find(Of ListView)(userView, "lstUser")
+        Assert.Equal({"alice", "bob"}, users.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
+        Dim trackView As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
+        Dim tracks As ListView = Find(Of ListView)(trackView, "lstTrack")
+        Assert.Equal({"Office", "Lab"}, tracks.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
     End Sub
 
     <Fact>

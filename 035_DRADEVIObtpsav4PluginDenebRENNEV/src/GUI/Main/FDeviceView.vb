@@ -6,7 +6,7 @@ Imports NodeType = DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.CDenebRENNEV
 Namespace GUI.Main
     ''' <summary>
     ''' The device window that GetDeviceInfoFormImpl returns: an MDI parent with the function tree
-    ''' on the left, the Mfp* child of the selected node, the File menu and the Load, Write and
+    ''' on the left, the Mfp* child of the selected node, the File and Edit menus and the Load, Write and
     ''' Close buttons. It loads the device when it is first shown.
     ''' </summary>
     Public Class FDeviceView
@@ -18,6 +18,13 @@ Namespace GUI.Main
         Friend WithEvents mnuLoadFromDevice As New ToolStripMenuItem
         Friend WithEvents mnuWriteToDevice As New ToolStripMenuItem
         Friend WithEvents mnuFileClose As New ToolStripMenuItem
+        Friend mnuEdit As New ToolStripMenuItem
+        Friend WithEvents mnuEditAdd As New ToolStripMenuItem
+        Friend WithEvents mnuEditModify As New ToolStripMenuItem
+        Friend WithEvents mnuEditRemove As New ToolStripMenuItem
+        Friend WithEvents mnuEditCopy As New ToolStripMenuItem
+        Friend WithEvents mnuEditPaste As New ToolStripMenuItem
+        Friend WithEvents mnuListColumnSetting As New ToolStripMenuItem
 
         Friend pnlLeft As New Panel With {.Name = "pnlLeft", .Dock = DockStyle.Left, .Width = 220}
         Friend lblSelectFunction_Acs As New Label With {.Name = "lblSelectFunction_Acs", .Dock = DockStyle.Top, .Height = 20}
@@ -33,6 +40,9 @@ Namespace GUI.Main
         Private m_Plugin As CDenebRENNEVOPh10Plugin
         Private m_ParameterInfo As CParameterInfo
         Private m_Views() As AbstractMfpView
+        Private m_ClipBoardDeviceManagementInfo As CDeviceManagementInfo
+        Private m_ClipBoardUser As New DataObjectV71.Device.UserAuth.CUserInfoCollection
+        Private m_ClipBoardTrack As New DataObjectV71.Device.UserAuth.CTrackInfoCollection
 
         Public Property LogFolderPath() As String
         Public Property TargetDevice() As DataObjectV71.CDevice
@@ -52,6 +62,22 @@ Namespace GUI.Main
             AddMenu(mnuFile, mnuWriteToDevice, "GUI.Main.FDeviceView.MenuItem_0_1")                   ' Write to device
             mnuFile.DropDownItems.Add(New ToolStripSeparator)
             AddMenu(mnuFile, mnuFileClose, "GUI.Main.FDeviceView.MenuItem_0_10")                      ' Close
+            AddMenu(Nothing, mnuEdit, "GUI.Main.FDeviceView.MenuItem_1")                              ' Edit
+            AddMenu(mnuEdit, mnuEditAdd, "GUI.Main.FDeviceView.MenuItem_1_0")                         ' Add
+            AddMenu(mnuEdit, mnuEditModify, "GUI.Main.FDeviceView.MenuItem_1_1")                      ' Modify
+            AddMenu(mnuEdit, mnuEditRemove, "GUI.Main.FDeviceView.MenuItem_1_2")                      ' Delete
+            mnuEdit.DropDownItems.Add(New ToolStripSeparator)
+            AddMenu(mnuEdit, mnuEditCopy, "GUI.Main.FDeviceView.MenuItem_1_4")                        ' Copy
+            AddMenu(mnuEdit, mnuEditPaste, "GUI.Main.FDeviceView.MenuItem_1_5")                       ' Paste
+            mnuEdit.DropDownItems.Add(New ToolStripSeparator)
+            AddMenu(mnuEdit, mnuListColumnSetting, "GUI.Main.FDeviceView.MenuItem_1_9")               ' List columns
+            ' Each edit item presses the button of the selected page that does the same.
+            mnuEditAdd.Tag = "btnAdd_AcsD"
+            mnuEditModify.Tag = "btnEdit_AcsD"
+            mnuEditRemove.Tag = "btnDelete_Acs"
+            mnuEditCopy.Tag = "btnCopy_Acs"
+            mnuEditPaste.Tag = "btnPaste_Acs"
+            mnuListColumnSetting.Tag = "btnListColumnSetting_AcsD"
 
             lblSelectFunction_Acs.Text = CResource.GetResource("GUI.Main.FDeviceView.pnlMain.pnlLeft.lblSelectFunction_Acs", "", "") ' Select a function
             btnLoad_AcsD.Text = CResource.GetResource("GUI.Main.FDeviceView.pnlButton.btnLoad_AcsD", "", "")     ' Load
@@ -144,7 +170,7 @@ Namespace GUI.Main
 
         Private Shared Function HasView(ByVal nodeType As NodeType) As Boolean
             Select Case nodeType
-                Case NodeType.DeviceSystemType, NodeType.DeviceCounterType, NodeType.BoxList
+                Case NodeType.DeviceSystemType, NodeType.DeviceCounterType, NodeType.BoxList, NodeType.AuthUserType, NodeType.AuthAccountType
                     Return True
             End Select
             Return False
@@ -160,6 +186,10 @@ Namespace GUI.Main
                     Return New MdiChild.DeviceInfo.MfpCounterInfo(info, device, m_ParameterInfo)
                 Case NodeType.BoxList
                     Return New MdiChild.BoxInfo.MfpBoxList(info, device, m_ParameterInfo)
+                Case NodeType.AuthUserType
+                    Return New MdiChild.AuthSetting.MfpUserSetting(info, device, m_ParameterInfo)
+                Case NodeType.AuthAccountType
+                    Return New MdiChild.AuthSetting.MfpTrackSetting(info, device, m_ParameterInfo)
             End Select
             Return Nothing
         End Function
@@ -251,9 +281,62 @@ Namespace GUI.Main
             Return result
         End Function
 
+        Private Sub EditMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditAdd.Click, mnuEditModify.Click, mnuEditRemove.Click, mnuEditCopy.Click, mnuEditPaste.Click, mnuListColumnSetting.Click
+            If tvwFunction.SelectedNode Is Nothing Then Return
+            Dim view As AbstractMfpView = m_Views(Array.IndexOf(m_ParameterInfo.FunctionValueArray, tvwFunction.SelectedNode.Tag))
+            If view Is Nothing Then Return
+            Dim found() As Control = view.Controls.Find(CStr(CType(sender, ToolStripMenuItem).Tag), True)
+            If found.Length > 0 AndAlso TypeOf found(0) Is Button Then CType(found(0), Button).PerformClick()
+        End Sub
+
         Private Sub CloseView(ByVal sender As Object, ByVal e As EventArgs) Handles btnCancel_AcsD.Click, mnuFileClose.Click
             Me.Close()
         End Sub
+#End Region
+
+#Region "Template and clipboard"
+        ''' <summary>
+        ''' The program's setting templates (Systemdata\Template\Template.xml beside the data folder).
+        ''' </summary>
+        Public Function GetTemplate() As v2.Plugin.InterfaceDefine.Template.CTemplate
+            Return v2.Plugin.InterfaceDefine.Template.CTemplate.CreateInstance(IO.Path.Combine(m_Plugin.DataFolderPath, "..", "Template", "Template.xml"))
+        End Function
+
+        Public ReadOnly Property ClipBoardDeviceManagementInfo() As CDeviceManagementInfo
+            Get
+                Return m_ClipBoardDeviceManagementInfo
+            End Get
+        End Property
+
+        Public Sub ClipBoardCopyUser(ByVal users As DataObjectV71.Device.UserAuth.CUserInfoCollection)
+            m_ClipBoardUser = users
+            m_ClipBoardDeviceManagementInfo = Me.TargetDeviceManagementInfo
+        End Sub
+
+        Public ReadOnly Property ClipBoardPasteUser() As DataObjectV71.Device.UserAuth.CUserInfoCollection
+            Get
+                Return m_ClipBoardUser
+            End Get
+        End Property
+
+        Public Function ClipBoardCountUser() As Integer
+            Return m_ClipBoardUser.Count
+        End Function
+
+        Public Sub ClipBoardCopyTrack(ByVal tracks As DataObjectV71.Device.UserAuth.CTrackInfoCollection)
+            m_ClipBoardTrack = tracks
+            m_ClipBoardDeviceManagementInfo = Me.TargetDeviceManagementInfo
+        End Sub
+
+        Public ReadOnly Property ClipBoardPasteTrack() As DataObjectV71.Device.UserAuth.CTrackInfoCollection
+            Get
+                Return m_ClipBoardTrack
+            End Get
+        End Property
+
+        Public Function ClipBoardCountTrack() As Integer
+            Return m_ClipBoardTrack.Count
+        End Function
 #End Region
 
     End Class

@@ -6,8 +6,9 @@ Namespace UserAuth.Parameter
     ''' <summary>
     ''' Trackが保持する情報
     ''' </summary>
-    ''' <remarks></remarks>
-    <XmlType(Namespace:="DataObjectV71.Device.UserAuth.Parameter")> _
+    ''' <remarks>Named Track, as the device's track list (AppReqGetTrackSetting) names it, which SdkLib 163
+    ''' reads into it.</remarks>
+    <XmlType("Track")> _
     Public Class CTrackSetting
 
         ''' <summary>

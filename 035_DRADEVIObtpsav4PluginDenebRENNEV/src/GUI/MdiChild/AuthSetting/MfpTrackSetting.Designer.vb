@@ -1,6 +1,6 @@
 Namespace GUI.MdiChild.AuthSetting
 Partial Class MfpTrackSetting
-    Inherits DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.AbstractMfpView
+    Inherits DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.MdiChild.AbstractMfpView
 
     'UserControl は Dispose をオーバーライドしてコンポーネントの一覧をクリーンアップします。
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

@@ -396,7 +396,7 @@ Namespace GUI.MdiChild.AuthSetting
 					' The new entry is Empty while in the dialog. It becomes Entry with
 					' IsDisplayValue True only when confirmed.
 					.IsDisplayValue = False
-					.EditFlag = Device.Common.CEnumDefine.EEditFlag.Empty
+					.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
 				End With
 
 				With fue
@@ -581,13 +581,13 @@ Namespace GUI.MdiChild.AuthSetting
 				'編集後の状態をセット
 				If CTrack.Validator(m_DeviceInfo.DeviceData.Authentication.AuthSetting, m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Security, objTrackInfo, intObjectIndex, m_DeviceInfo.DeviceData.Authentication.TrackCollection, strErrorMessage) = False Then
 					'検証エラー
-					objTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.ErrorData
+					objTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.ErrorModify
 				ElseIf (intObjectIndex + 1) > GetOriginalCollection.Count Then
 					'新規登録
 					objTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Entry
 				ElseIf objTrackInfo.Equals(GetOriginalInfo(intObjectIndex)) Then
 					'編集なし
-					objTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.NonEdit
+					objTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange
 				Else
 					'編集済み
 					objTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Edited
@@ -729,7 +729,7 @@ Namespace GUI.MdiChild.AuthSetting
 						.EditTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Entry
 					ElseIf .EditTrackInfo.Equals(GetOriginalInfo(intObjectIndex)) Then
 						'編集なし
-						.EditTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.NonEdit
+						.EditTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange
 					Else
 						'編集済み
 						.EditTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Edited
@@ -1034,7 +1034,7 @@ Namespace GUI.MdiChild.AuthSetting
 		''' </summary>
 		''' <param name="intObjectIndex">オブジェクトのインデックス</param>
 		''' <remarks></remarks>
-		Default Private Property [GetObject](ByVal intObjectIndex As Integer) As CTrackInfo
+		Default Friend Property [GetObject](ByVal intObjectIndex As Integer) As CTrackInfo
 			Get
 				' Indexes the working collection by object index, which is the row Tag and not the
 				' row position.
@@ -1200,7 +1200,7 @@ Namespace GUI.MdiChild.AuthSetting
 
 			For Each lvi As ListViewItem In lstTrack.SelectedItems
 				Select Case [GetObject](GetObjectIndex(lvi)).EditFlag
-					Case Device.Common.CEnumDefine.EEditFlag.ErrorData, Device.Common.CEnumDefine.EEditFlag.ErrorDelete
+					Case Device.Common.CEnumDefine.EEditFlag.ErrorModify, Device.Common.CEnumDefine.EEditFlag.ErrorRegist
 						Return True
 				End Select
 			Next
@@ -1785,7 +1785,7 @@ Namespace GUI.MdiChild.AuthSetting
 										m_DeviceInfo.DeviceData.Authentication.TrackCollection, _
 										strMsg) = False Then
 						' A paste that fails validation is still stored, flagged ErrorData.
-						objCollection(intEditIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.ErrorData
+						objCollection(intEditIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.ErrorModify
 					End If
 
 				End With
@@ -1924,13 +1924,13 @@ Namespace GUI.MdiChild.AuthSetting
 							' NonEdit becomes Edited when the user now differs from the original.
 							' Edited goes back to NonEdit when it now equals it. Other flags are
 							' left as they are.
-							If obju.EditFlag = Device.Common.CEnumDefine.EEditFlag.NonEdit Then
+							If obju.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange Then
 								If Not (objOriginalUserInfo Is Nothing) AndAlso Not obju.Equals(objOriginalUserInfo) Then
 									obju.EditFlag = Device.Common.CEnumDefine.EEditFlag.Edited
 								End If
 							Else
 								If obju.EditFlag = Device.Common.CEnumDefine.EEditFlag.Edited AndAlso Not (objOriginalUserInfo Is Nothing) AndAlso obju.Equals(objOriginalUserInfo) Then
-									obju.EditFlag = Device.Common.CEnumDefine.EEditFlag.NonEdit
+									obju.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange
 								End If
 							End If
 						End If

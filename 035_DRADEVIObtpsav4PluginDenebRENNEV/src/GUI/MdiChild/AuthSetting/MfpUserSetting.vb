@@ -378,7 +378,7 @@ Namespace GUI.MdiChild.AuthSetting
                     .OriginalUserInfo = objAdd.Copy()
                     .UserBoxCount = 0
                     If .ShowDialog() = Windows.Forms.DialogResult.OK Then
-                        .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.DIRTY
+                        .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Entry
                         .EditUserInfo.IsDisplayValue = True
 
                         m_DeviceInfo.DeviceData.Authentication.UserCollection.Add(.EditUserInfo)
@@ -550,16 +550,16 @@ Namespace GUI.MdiChild.AuthSetting
                     If Not Utility.CUser.Validator(objTarget, m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Security, m_DeviceInfo.DeviceData.Authentication.AuthSetting,
                                                    intIndex, m_DeviceInfo.DeviceData.Authentication.UserCollection, m_DeviceInfo.DeviceData.Authentication.TrackCollection, Utility.CUser.IsVisibleTrackSetting(m_DeviceInfo), errMsg, _
                                                    m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting) Then
-                        objTarget.EditFlag = CEnumDefine.EEditFlag.ERROR
+                        objTarget.EditFlag = CEnumDefine.EEditFlag.Err_Entry
                     Else
                         ' Beyond the baseline count means the user was appended since load, so it
                         ' stays DIRTY. Otherwise the flag is NORMAL when equal to the loaded user
                         ' and EDITED when it differs. For example, with 10 loaded users, index 10
                         ' is DIRTY.
                         If (intIndex + 1) > Me.GetOriginalCollection.Count Then
-                            objTarget.EditFlag = CEnumDefine.EEditFlag.DIRTY
+                            objTarget.EditFlag = CEnumDefine.EEditFlag.Entry
                         ElseIf objTarget.Equals(Me.GetOriginalInfo(intIndex)) = True Then
-                            objTarget.EditFlag = CEnumDefine.EEditFlag.NORMAL
+                            objTarget.EditFlag = CEnumDefine.EEditFlag.NotEdited
                         Else
                             objTarget.EditFlag = CEnumDefine.EEditFlag.EDITED
                         End If
@@ -691,7 +691,7 @@ Namespace GUI.MdiChild.AuthSetting
                 If Me.GetObject(intIndex).IsError Then
                     objUser = New CUserInfo
                     objUser.SetDefault()
-                ElseIf Me.GetObject(intIndex).EditFlag = CEnumDefine.EEditFlag.DIRTY Then
+                ElseIf Me.GetObject(intIndex).EditFlag = CEnumDefine.EEditFlag.Entry Then
                     objUser = New CUserInfo
                     objUser.SetDefault()
                 Else
@@ -708,9 +708,9 @@ Namespace GUI.MdiChild.AuthSetting
                     ' Same flag rule as SetList: past the baseline count gives DIRTY, equal to the
                     ' baseline gives NORMAL, otherwise EDITED.
                     If intIndex + 1 > Me.GetOriginalCollection.Count Then
-                        .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.DIRTY
+                        .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Entry
                     ElseIf .EditUserInfo.Equals(Me.GetOriginalInfo(intIndex)) = True Then
-                        .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.NORMAL
+                        .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.NotEdited
                     Else
                         .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.EDITED
                     End If
@@ -980,7 +980,7 @@ Namespace GUI.MdiChild.AuthSetting
         ''' <param name="intObjectIndex">オブジェクトのインデックス。</param>
         ''' <value>設定する値</value>
         ''' <returns>インデックス位置のオブジェクト</returns>
-        Default Private Property [GetObject](ByVal intObjectIndex As Integer) As CUserInfo
+        Default Friend Property [GetObject](ByVal intObjectIndex As Integer) As CUserInfo
             Get
                 With m_DeviceInfo.DeviceData.Authentication
                     Return .UserCollection.Item(intObjectIndex)
@@ -1121,9 +1121,9 @@ Namespace GUI.MdiChild.AuthSetting
         Private Function isSelectedErrorData() As Boolean
             For Each objListItem As ListViewItem In lstUser.SelectedItems
                 Select Case GetObject(GetObjectIndex(objListItem)).EditFlag
-                    Case CEnumDefine.EEditFlag.ERROR
+                    Case CEnumDefine.EEditFlag.Err_Entry
                         Return True
-                    Case CEnumDefine.EEditFlag.ERROR_DISPLAY
+                    Case CEnumDefine.EEditFlag.Err_NotEntry
                         Return True
                     Case Else
                 End Select
@@ -1600,7 +1600,7 @@ Namespace GUI.MdiChild.AuthSetting
                         ' An appended user's AuthNo is the new collection count as text. For
                         ' example, appending to 9 users gives "10".
                         strAuthNo = intCount.ToString
-                        intEditFlag = CEnumDefine.EEditFlag.DIRTY
+                        intEditFlag = CEnumDefine.EEditFlag.Entry
 
                     Else
                         intCollectObjectIndex = intStartIndex
@@ -1620,7 +1620,7 @@ Namespace GUI.MdiChild.AuthSetting
                     ' Each pasted user is validated against the collection as it stands after this
                     ' paste step. On failure, the ERROR flag replaces DIRTY or EDITED.
                     blnIsValid = Utility.CUser.Validator(.Item(intCollectObjectIndex), m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Security, m_DeviceInfo.DeviceData.Authentication.AuthSetting, intCollectObjectIndex, m_DeviceInfo.DeviceData.Authentication.UserCollection, m_DeviceInfo.DeviceData.Authentication.TrackCollection, Utility.CUser.IsVisibleTrackSetting(m_DeviceInfo), strErrMsg, m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting)
-                    If Not blnIsValid Then .Item(intCollectObjectIndex).EditFlag = CEnumDefine.EEditFlag.ERROR
+                    If Not blnIsValid Then .Item(intCollectObjectIndex).EditFlag = CEnumDefine.EEditFlag.Err_Entry
                 End With
 
                 ' After an append intStartIndex is -1, so the next search starts again at row 0.

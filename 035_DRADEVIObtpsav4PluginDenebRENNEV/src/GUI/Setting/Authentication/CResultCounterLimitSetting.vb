@@ -488,8 +488,8 @@ Namespace GUI.Setting.Authentication
                     If blnIsChangedTotalLimitSetting = True Or _
                         blnIsChangedColorLimitSetting = True Or _
                         blnIsChangedBwLimitSetting = True Then
-                        If .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Update Then
-                            .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
+                        If .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Edited Then
+                            .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NoChange
                         End If
                     End If
                 End If
@@ -557,8 +557,8 @@ Namespace GUI.Setting.Authentication
                     If blnIsChangedTotalLimitSetting = True Or _
                         blnIsChangedColorLimitSetting = True Or _
                         blnIsChangedBwLimitSetting = True Then
-                        If .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Update Then
-                            .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
+                        If .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Edited Then
+                            .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotEdited
                         End If
                     End If
                 End If
@@ -637,10 +637,10 @@ Namespace GUI.Setting.Authentication
                     ' Entries flagged Insert are never marked for counter clearing. Every other
                     ' registered entry is marked, and an Update flag is reset to None, as in the
                     ' limit update.
-                    If .EditFlag <> DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Insert Then
+                    If .EditFlag <> DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Entry Then
                         .IsExecuteCounterClear = True
-                        If .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Update Then
-                            .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
+                        If .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Edited Then
+                            .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NoChange
                         End If
                     End If
 
@@ -659,10 +659,10 @@ Namespace GUI.Setting.Authentication
 
                     ' The same rule applies as for tracks: Insert entries are skipped, and an
                     ' Update flag becomes None.
-                    If .EditFlag <> DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Insert Then
+                    If .EditFlag <> DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Entry Then
                         .IsExecuteCounterClear = True
-                        If .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Update Then
-                            .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
+                        If .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Edited Then
+                            .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotEdited
                         End If
                     End If
 
