@@ -187,4 +187,49 @@ Public Class Plugin035Tests
         Assert.Equal(UserNames(view), UserNames(opened))
     End Sub
 
+    ''' <summary>Answers a file dialog (Mono's: the file name box is its editable combo box) with a path.</summary>
+    Private Shared Sub TypeFileName(ByVal dialog As Form, ByVal fileName As String)
+        For Each box As ComboBox In AllControls(dialog).OfType(Of ComboBox).Where(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+            box.Text = fileName
+        Next
+    End Sub
+
+    Private Shared Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
+    End Function
+
+    ''' <summary>Clicks a menu item of the window (its name is the tail of its text's resource key).</summary>
+    Private Shared Sub ClickMenu(ByVal view As FDeviceView, ByVal name As String)
+        Dim items As Func(Of ToolStripItemCollection, IEnumerable(Of ToolStripMenuItem)) = Nothing
+        items = Function(c) c.OfType(Of ToolStripMenuItem).SelectMany(Function(i) {i}.Concat(items(i.DropDownItems)))
+        Dim item As ToolStripMenuItem = Assert.Single(items(view.MainMenuStrip.Items), Function(i) i.Name = name)
+        item.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub AddressBookImportedFromABackupFileWithItsKeyAndRefusedWithAWrongKey()
+        Dim plugin As CDenebRENNEVOPh10Plugin = NewPlugin()
+        Dim view As FDeviceView = Open(plugin)
+        Dim backup As String = Path.Combine(m_Folder, "backup.bin")
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, backup, "backup-key"))
+        view.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).First(Function(a) a.Name = "Support").Name = "Service desk"
+
+        ' A wrong key: the file is not read, the window keeps its data.
+        Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_3_0"),
+                                                 Sub(dialog)
+                                                     TypeFileName(dialog, backup)
+                                                     If dialog.Name = "FInputCryptoKey" Then Find(Of TextBox)(dialog, "txtPassword").Text = "wrong"
+                                                 End Sub)
+        Assert.Contains("FInputCryptoKey", asked)
+        Assert.Contains("Service desk", Registered(view.TargetDevice.DeviceData.Address.AbbrCollection))
+
+        ' Its key: the address book of the file is the window's again.
+        Answering(Sub() ClickMenu(view, "MenuItem_0_3_0"),
+                  Sub(dialog)
+                      TypeFileName(dialog, backup)
+                      If dialog.Name = "FInputCryptoKey" Then Find(Of TextBox)(dialog, "txtPassword").Text = "backup-key"
+                  End Sub)
+        Assert.Equal({"Sales", "Support", "Accounts"}, Registered(view.TargetDevice.DeviceData.Address.AbbrCollection))
+    End Sub
+
 End Class

@@ -1129,6 +1129,10 @@ Namespace UserAuth
             UserAuthAndTrackAndExtServer '! <1st modal tab [User Auth. and Track and ExtServer] (5.0)
 
             ErrorMode
+            ' The user-name modes (user name, fax and user name) plug-in 035's backup import compares;
+            ' SimpleAuthenticateMode_MideVan gives neither, as V7.1's settings hold no such mode.
+            UserPassword
+            UserPasswordIfax
         End Enum
 
         ''' <summary>

@@ -18,6 +18,8 @@ Namespace GUI.Main
         Friend WithEvents mnuLoadFromDevice As New ToolStripMenuItem
         Friend WithEvents mnuWriteToDevice As New ToolStripMenuItem
         Friend WithEvents mnuFileClose As New ToolStripMenuItem
+        Friend mnuFileImport As New ToolStripMenuItem
+        Friend WithEvents mnuFileImportFromFile As New ToolStripMenuItem
         Friend mnuEdit As New ToolStripMenuItem
         Friend WithEvents mnuEditAdd As New ToolStripMenuItem
         Friend WithEvents mnuEditModify As New ToolStripMenuItem
@@ -60,6 +62,9 @@ Namespace GUI.Main
             AddMenu(Nothing, mnuFile, "GUI.Main.FDeviceView.MenuItem_0")                              ' File
             AddMenu(mnuFile, mnuLoadFromDevice, "GUI.Main.FDeviceView.MenuItem_0_0")                  ' Load from device
             AddMenu(mnuFile, mnuWriteToDevice, "GUI.Main.FDeviceView.MenuItem_0_1")                   ' Write to device
+            mnuFile.DropDownItems.Add(New ToolStripSeparator)
+            AddMenu(mnuFile, mnuFileImport, "GUI.Main.FDeviceView.MenuItem_0_3")                      ' Import
+            AddMenu(mnuFileImport, mnuFileImportFromFile, "GUI.Main.FDeviceView.MenuItem_0_3_0")       ' From a file
             mnuFile.DropDownItems.Add(New ToolStripSeparator)
             AddMenu(mnuFile, mnuFileClose, "GUI.Main.FDeviceView.MenuItem_0_10")                      ' Close
             AddMenu(Nothing, mnuEdit, "GUI.Main.FDeviceView.MenuItem_1")                              ' Edit
@@ -280,6 +285,22 @@ Namespace GUI.Main
             End If
             Return result
         End Function
+
+        ''' <summary>
+        ''' Takes the address book of a backup file (*.bin, asked with its crypto key) of this device
+        ''' into the window's data, to be written as a restore.
+        ''' </summary>
+        Private Sub ImportAddressFromFile(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileImportFromFile.Click
+            Dim import As New FileIO.CFileImport(Me)
+            Dim device As DataObjectV71.CDevice = Me.TargetDevice
+            If import.ExecuteImportAddress(device, Me.TargetDeviceManagementInfo, m_Plugin.HelpFolderPath, Now.ToString(), False) Then
+                Me.TargetDevice = device
+                BuildFunctionTree()
+            ElseIf Not import.UserCancel Then
+                Dim msg As New CMessageBox(m_Plugin.MessageBoxTitle)
+                msg.ShowErrorMsg("Message_FailedFileUnmatchPassword", "")
+            End If
+        End Sub
 
         Private Sub EditMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditAdd.Click, mnuEditModify.Click, mnuEditRemove.Click, mnuEditCopy.Click, mnuEditPaste.Click, mnuListColumnSetting.Click
             If tvwFunction.SelectedNode Is Nothing Then Return

@@ -345,8 +345,8 @@ Namespace GUI.Main.FileIO
                         End If
                     End If
                     '認証方式から　「ミドルウェア認証」がOFFの場合
-                    If m_ImportDevice.DeviceDataB02VLAN.Authentication.AuthSetting.AuthenticateMode = DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.D_KMMP Then
-                        ' A backup using the D_KMMP authentication mode is refused whatever the
+                    If m_ImportDevice.DeviceDataB02VLAN.Authentication.AuthSetting.AuthenticateMode = DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.MiddleServer Then
+                        ' A backup using the middle-server authentication mode is refused whatever the
                         ' target uses.
                         m_check = False ' かつインポート元機器のミドルウェアがオンの場合
                         bOptionConflict = True
@@ -461,7 +461,7 @@ Namespace GUI.Main.FileIO
                         End If
                     End If
                     '認証方式から　「ミドルウェア認証」がOFFの場合
-                    If m_ImportDevice.DeviceDataB02.Authentication.AuthSetting.AuthenticateMode = DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.D_KMMP Then
+                    If m_ImportDevice.DeviceDataB02.Authentication.AuthSetting.AuthenticateMode = DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.MiddleServer Then
                         ' Same middleware refusals as the VLAN branch, read from DeviceDataB02.
                         m_check = False ' かつインポート元機器のミドルウェアがオンの場合
                         bOptionConflict = True
@@ -569,56 +569,56 @@ Namespace GUI.Main.FileIO
         End Function
 
         ''' <summary>
-        ''' Makes the imported address book go out as a restore. Entries marked Delete in DeviceData
-        ''' and DeviceDataVLAN go back to None. Every address and scan entry in DeviceDataB02, and
-        ''' every address entry in DeviceDataB02VLAN, is replaced by a blank object flagged Edit.
+        ''' Makes the imported address book go out as a restore. Entries marked Deleted in DeviceData
+        ''' and DeviceDataVLAN go back to Registered. Every address and scan entry in DeviceDataB02, and
+        ''' every address entry in DeviceDataB02VLAN, is replaced by a blank object flagged Modified.
         ''' List counts are kept and only contents change. Scan lists of DeviceDataVLAN are not
         ''' touched.
         ''' </summary>
         Private Sub setAddressDataEditFlag(ByVal _Device As DataObjectV71.CDevice)
 
             For i As Integer = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1
-                If _Device.DeviceData.Address.AbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.Address.AbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
+                If _Device.DeviceData.Address.AbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.Address.AbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
 
             For i As Integer = 0 To _Device.DeviceData.Address.GroupAbbrCollection.Count - 1
-                If _Device.DeviceData.Address.GroupAbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.Address.GroupAbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
+                If _Device.DeviceData.Address.GroupAbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.Address.GroupAbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
 
             For i As Integer = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1
-                If _Device.DeviceData.Address.ProgramKeyCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.Address.ProgramKeyCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
+                If _Device.DeviceData.Address.ProgramKeyCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.Address.ProgramKeyCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
             For i As Integer = 0 To _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Count - 1
-                If _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
+                If _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
 
             'スキャン設定の特別処理
             For i As Integer = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
             For i As Integer = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
             For i As Integer = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
             For i As Integer = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
 
@@ -626,80 +626,80 @@ Namespace GUI.Main.FileIO
             ' B02およびB01にはアドレス帳データを存在させない処理 DeviceDataB02はnewしないとdeleteフラグではじかれてしまう・・
             For i As Integer = 0 To _Device.DeviceDataB02.Address.AbbrCollection.Count - 1
                 _Device.DeviceDataB02.Address.AbbrCollection.Item(i) = New DataObjectV71.Device.Address.CAbbr()
-                _Device.DeviceDataB02.Address.AbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Edit
+                _Device.DeviceDataB02.Address.AbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
             Next
             For i As Integer = 0 To _Device.DeviceDataB02.Address.GroupAbbrCollection.Count - 1
                 _Device.DeviceDataB02.Address.GroupAbbrCollection.Item(i) = New DataObjectV71.Device.Address.CGroupAbbr()
-                _Device.DeviceDataB02.Address.GroupAbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Edit
+                _Device.DeviceDataB02.Address.GroupAbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
             Next
             For i As Integer = 0 To _Device.DeviceDataB02.Address.ProgramKeyCollection.Count - 1
                 _Device.DeviceDataB02.Address.ProgramKeyCollection.Item(i) = New DataObjectV71.Device.Address.CProgramKey()
-                _Device.DeviceDataB02.Address.ProgramKeyCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Edit
+                _Device.DeviceDataB02.Address.ProgramKeyCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
             Next
             For i As Integer = 0 To _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList.Count - 1
                 _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList.Item(i) = New DataObjectV71.Device.Address.Parameter.CProgramPageName()
-                _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Edit
+                _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
             Next
 
             'スキャン設定の特別処理
             For i As Integer = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Item(i) = New DataObjectV71.Device.AdminSetting.Permanent.Parameter.CSubjectSetting()
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Edit
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
             Next
             For i As Integer = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Item(i) = New DataObjectV71.Device.AdminSetting.Permanent.Parameter.CContentSetting()
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Edit
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
             Next
             For i As Integer = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Item(i) = New DataObjectV71.Device.AdminSetting.Permanent.Parameter.CPrefixSetting()
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Edit
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
             Next
             For i As Integer = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Item(i) = New DataObjectV71.Device.AdminSetting.Permanent.Parameter.CSuffixSetting()
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Edit
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
             Next
 
             '----- Change START 2014.07.10 -----
             ' VLAN側も削除したデータを戻す
             For i As Integer = 0 To _Device.DeviceDataVLAN.Address.AbbrCollection.Count - 1
-                If _Device.DeviceDataVLAN.Address.AbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceDataVLAN.Address.AbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
+                If _Device.DeviceDataVLAN.Address.AbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceDataVLAN.Address.AbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
 
             For i As Integer = 0 To _Device.DeviceDataVLAN.Address.GroupAbbrCollection.Count - 1
-                If _Device.DeviceDataVLAN.Address.GroupAbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceDataVLAN.Address.GroupAbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
+                If _Device.DeviceDataVLAN.Address.GroupAbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceDataVLAN.Address.GroupAbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
 
             For i As Integer = 0 To _Device.DeviceDataVLAN.Address.ProgramKeyCollection.Count - 1
-                If _Device.DeviceDataVLAN.Address.ProgramKeyCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceDataVLAN.Address.ProgramKeyCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
+                If _Device.DeviceDataVLAN.Address.ProgramKeyCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceDataVLAN.Address.ProgramKeyCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
             For i As Integer = 0 To _Device.DeviceDataVLAN.Address.ProgramPageNameInf.ProgramPageNameList.Count - 1
-                If _Device.DeviceDataVLAN.Address.ProgramPageNameInf.ProgramPageNameList.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete Then
-                    _Device.DeviceDataVLAN.Address.ProgramPageNameInf.ProgramPageNameList.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
+                If _Device.DeviceDataVLAN.Address.ProgramPageNameInf.ProgramPageNameList.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    _Device.DeviceDataVLAN.Address.ProgramPageNameInf.ProgramPageNameList.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
 
             ' B02およびB01にはアドレス帳データを存在させない処理 DeviceDataB02はnewしないとdeleteフラグではじかれてしまう・・
             For i As Integer = 0 To _Device.DeviceDataB02VLAN.Address.AbbrCollection.Count - 1
                 _Device.DeviceDataB02VLAN.Address.AbbrCollection.Item(i) = New DataObjectV71.Device.Address.CAbbr()
-                _Device.DeviceDataB02VLAN.Address.AbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Edit
+                _Device.DeviceDataB02VLAN.Address.AbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
             Next
             For i As Integer = 0 To _Device.DeviceDataB02VLAN.Address.GroupAbbrCollection.Count - 1
                 _Device.DeviceDataB02VLAN.Address.GroupAbbrCollection.Item(i) = New DataObjectV71.Device.Address.CGroupAbbr()
-                _Device.DeviceDataB02VLAN.Address.GroupAbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Edit
+                _Device.DeviceDataB02VLAN.Address.GroupAbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
             Next
             For i As Integer = 0 To _Device.DeviceDataB02VLAN.Address.ProgramKeyCollection.Count - 1
                 _Device.DeviceDataB02VLAN.Address.ProgramKeyCollection.Item(i) = New DataObjectV71.Device.Address.CProgramKey()
-                _Device.DeviceDataB02VLAN.Address.ProgramKeyCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Edit
+                _Device.DeviceDataB02VLAN.Address.ProgramKeyCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
             Next
             For i As Integer = 0 To _Device.DeviceDataB02VLAN.Address.ProgramPageNameInf.ProgramPageNameList.Count - 1
                 _Device.DeviceDataB02VLAN.Address.ProgramPageNameInf.ProgramPageNameList.Item(i) = New DataObjectV71.Device.Address.Parameter.CProgramPageName()
-                _Device.DeviceDataB02VLAN.Address.ProgramPageNameInf.ProgramPageNameList.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Edit
+                _Device.DeviceDataB02VLAN.Address.ProgramPageNameInf.ProgramPageNameList.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
             Next
 
 
