@@ -232,4 +232,45 @@ Public Class Plugin035Tests
         Assert.Equal({"Sales", "Support", "Accounts"}, Registered(view.TargetDevice.DeviceData.Address.AbbrCollection))
     End Sub
 
+    <Fact>
+    Public Sub SpeedDialsOfAnOldDeviceAreAddedToTheFreeNumbersAndWritten()
+        ' The old device (stubs/OldDeviceImport): a PI3502 at 127.0.0.1 whose export holds two entries.
+        Dim oldDevices As String = Path.Combine(m_Folder, "old")
+        Directory.CreateDirectory(Path.Combine(oldDevices, "127.0.0.1"))
+        File.WriteAllText(Path.Combine(oldDevices, "127.0.0.1", "login.txt"), "secret")
+        File.WriteAllText(Path.Combine(oldDevices, "127.0.0.1", "PI3502_Abbr.txt"),
+                          String.Join(vbTab, {"1", "", "old@example.com", "Old office", "", "", "", "", "", "", "", "", "", "", "", "1"}) & vbCrLf &
+                          String.Join(vbTab, {"2", "", "desk@example.com", "Old desk", "", "", "", "", "", "", "", "", "", "", "", "1"}) & vbCrLf)
+        Environment.SetEnvironmentVariable("PSA_OLDDEVICE_DIR", oldDevices)
+        Try
+            Dim view As FDeviceView = Open(NewPlugin())
+            Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_3_3"),
+                                                     Sub(dialog)
+                                                         Select Case dialog.Name
+                                                             Case "frmSelectDevice"
+                                                                 Find(Of RadioButton)(dialog, "rdoInputIp").Checked = True
+                                                                 Find(Of ComboBox)(dialog, "cmbSelectOLDDevice").SelectedItem = "PI3502"
+                                                                 Find(Of TextBox)(dialog, "txtIPAddr").Text = "127.0.0.1"
+                                                             Case "frmInputPassword"
+                                                                 ' A PsaTextBox, whose Text (Shadows) is its inner box's.
+                                                                 CObj(Assert.Single(dialog.Controls.Find("txtPassWord_Acs", True))).Text = "secret"
+                                                             Case "frmSelectABURecord"
+                                                                 For Each item As ListViewItem In Find(Of ListView)(dialog, "lstRecord").Items
+                                                                     item.Selected = True
+                                                                 Next
+                                                                 Find(Of Button)(dialog, "btnSelect").PerformClick()
+                                                         End Select
+                                                     End Sub)
+            Assert.Equal({"frmSelectDevice", "frmInputPassword", "frmImportFileSelecter", "frmSelectABURecord"}, asked)
+            ' The registered entries stay; the old ones fill the first free numbers.
+            Assert.Equal({"Sales", "Support", "Accounts", "Old office", "Old desk"}, Registered(view.TargetDevice.DeviceData.Address.AbbrCollection))
+            Answering(Sub() Assert.True(view.WriteDevice()))
+        Finally
+            Environment.SetEnvironmentVariable("PSA_OLDDEVICE_DIR", Nothing)
+        End Try
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"Sales", "Support", "Accounts", "Old office", "Old desk"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
+    End Sub
+
 End Class

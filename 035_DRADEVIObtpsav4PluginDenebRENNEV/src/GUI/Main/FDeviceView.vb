@@ -20,6 +20,7 @@ Namespace GUI.Main
         Friend WithEvents mnuFileClose As New ToolStripMenuItem
         Friend mnuFileImport As New ToolStripMenuItem
         Friend WithEvents mnuFileImportFromFile As New ToolStripMenuItem
+        Friend WithEvents mnuFileImportFromOldDeviceFile As New ToolStripMenuItem
         Friend mnuEdit As New ToolStripMenuItem
         Friend WithEvents mnuEditAdd As New ToolStripMenuItem
         Friend WithEvents mnuEditModify As New ToolStripMenuItem
@@ -65,6 +66,7 @@ Namespace GUI.Main
             mnuFile.DropDownItems.Add(New ToolStripSeparator)
             AddMenu(mnuFile, mnuFileImport, "GUI.Main.FDeviceView.MenuItem_0_3")                      ' Import
             AddMenu(mnuFileImport, mnuFileImportFromFile, "GUI.Main.FDeviceView.MenuItem_0_3_0")       ' From a file
+            AddMenu(mnuFileImport, mnuFileImportFromOldDeviceFile, "GUI.Main.FDeviceView.MenuItem_0_3_3") ' From an old device
             mnuFile.DropDownItems.Add(New ToolStripSeparator)
             AddMenu(mnuFile, mnuFileClose, "GUI.Main.FDeviceView.MenuItem_0_10")                      ' Close
             AddMenu(Nothing, mnuEdit, "GUI.Main.FDeviceView.MenuItem_1")                              ' Edit
@@ -300,6 +302,31 @@ Namespace GUI.Main
                 Dim msg As New CMessageBox(m_Plugin.MessageBoxTitle)
                 msg.ShowErrorMsg("Message_FailedFileUnmatchPassword", "")
             End If
+        End Sub
+
+        ''' <summary>
+        ''' Imports the speed dials (into the free numbers, from the first) or, on the tracks page, the
+        ''' account tracks of an old device through DeviceImportLib, then shows them as added.
+        ''' </summary>
+        Private Sub ImportFromOldDevice(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileImportFromOldDeviceFile.Click
+            Dim access As New Controls.CDeviceAccess(Me, m_ParameterInfo)
+            Dim device As DataObjectV71.CDevice = Me.TargetDevice
+            Dim result As String
+            Dim view As AbstractMfpView = Nothing
+            If tvwFunction.SelectedNode IsNot Nothing Then view = m_Views(Array.IndexOf(m_ParameterInfo.FunctionValueArray, tvwFunction.SelectedNode.Tag))
+            If tvwFunction.SelectedNode IsNot Nothing AndAlso NodeType.AuthAccountType.Equals(tvwFunction.SelectedNode.Tag) Then
+                result = access.LoadTrackFromOldDevice(device)
+            Else
+                Dim intEntry, intEmpty, intError As Integer
+                Utility.CAbbr.DataCount(device.DeviceData.Address.AbbrCollection, intEntry, intEmpty, intError)
+                result = access.LoadAbbrFromOldDevice(intEmpty, intEmpty, device, 0)
+            End If
+            If result <> "" Then
+                Dim msg As New CMessageBox(m_Plugin.MessageBoxTitle)
+                msg.ShowErrorMsg(result, "")
+            End If
+            If view IsNot Nothing Then CObj(view).DispListView()
+            m_ParameterInfo.UpdateTree(device)
         End Sub
 
         Private Sub EditMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditAdd.Click, mnuEditModify.Click, mnuEditRemove.Click, mnuEditCopy.Click, mnuEditPaste.Click, mnuListColumnSetting.Click
