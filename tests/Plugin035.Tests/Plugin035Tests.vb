@@ -273,4 +273,38 @@ Public Class Plugin035Tests
         Assert.Equal({"Sales", "Support", "Accounts", "Old office", "Old desk"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
     End Sub
 
+    <Fact>
+    Public Sub BulkCopySourceTaskGivesFunctionPlugin119TheDeviceAsV30()
+        ' As function plug-in 119 takes the source device: the plug-in's GetBulkCopySourceDeviceLoadTask,
+        ' run from a window's message loop, starting from the device's local file of its first load.
+        Dim plugin As CDenebRENNEVOPh10Plugin = NewPlugin()
+        Dim view As FDeviceView = Open(plugin)
+        Dim exported As String = Path.Combine(m_Folder, "exported.dat")
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, exported, CryptoKey))
+        Assert.True(plugin.SaveLocalFile(exported, CryptoKey, Path.Combine(m_Folder, "source.bin"), CryptoKey))
+        plugin.TargetDeviceManagementInfo.LocalFileName = "source.bin"
+        Dim task As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.IExecutableTask = plugin.GetBulkCopySourceDeviceLoadTask("bulkcopy.log")
+
+        Dim answer As New Timer With {.Interval = 100}
+        AddHandler answer.Tick, Sub()
+                                    For Each open As DRADEVIO.bt.psa.v4.SdkLibV71.Gui.FSSLNone In Application.OpenForms.OfType(Of DRADEVIO.bt.psa.v4.SdkLibV71.Gui.FSSLNone)().ToList()
+                                        open.DialogResult = DialogResult.OK
+                                    Next
+                                End Sub
+        Dim parent As New Form With {.ShowInTaskbar = False}
+        m_Views.Add(parent)
+        task.Parent = parent
+        answer.Start()
+        Try
+            task.Execute()
+        Finally
+            answer.Stop()
+            answer.Dispose()
+        End Try
+
+        Assert.True(task.ExecuteResult)
+        Dim v30 As DRADEVIO.bt.psa.v3.DataObjectV30.CDevice = task.DeviceDataList.OfType(Of DRADEVIO.bt.psa.v3.DataObjectV30.CDevice)().Single()
+        Assert.Equal({"Sales", "Support", "Accounts"}, v30.DeviceDataB02.Address.AbbrCollection.Cast(Of DRADEVIO.bt.psa.v3.DataObjectV30.Device.Address.CAbbr)().Select(Function(a) a.Name).Where(Function(n) Not String.IsNullOrEmpty(n)))
+    End Sub
+
 End Class
