@@ -20,6 +20,7 @@ Public Class Plugin035Tests
     Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "Plugin035Tests" & Guid.NewGuid().ToString("N"))
     Private m_Device As OpenApiDevice.DeviceServer
     Private ReadOnly m_Views As New List(Of Form)
+    Private ReadOnly m_Files As New List(Of String)
 
     Public Sub New()
         Directory.CreateDirectory(m_Folder)
@@ -34,6 +35,7 @@ Public Class Plugin035Tests
         Next
         m_Device.Stop()
         Directory.Delete(m_Folder, True)
+        m_Files.ForEach(Sub(f) File.Delete(f))
     End Sub
 
     ''' <summary>The plug-in set up as the program sets it up for a device it opens.</summary>
@@ -210,7 +212,9 @@ Public Class Plugin035Tests
     Public Sub AddressBookImportedFromABackupFileWithItsKeyAndRefusedWithAWrongKey()
         Dim plugin As CDenebRENNEVOPh10Plugin = NewPlugin()
         Dim view As FDeviceView = Open(plugin)
-        Dim backup As String = Path.Combine(m_Folder, "backup.bin")
+        ' In the temp folder itself, which stays: Mono's file dialog keeps the folder of the file it last opened.
+        Dim backup As String = Path.Combine(Path.GetTempPath(), "Plugin035Tests" & Guid.NewGuid().ToString("N") & ".bin")
+        m_Files.Add(backup)
         Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, backup, "backup-key"))
         view.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).First(Function(a) a.Name = "Support").Name = "Service desk"
 
