@@ -32,7 +32,7 @@ Public Class DeviceListTests
         Assert.Equal("127.0.0.1", read.GetValueAsString("HostAddress"))
         Assert.Equal(DRADEVIO.bt.psda.Core.DeviceManager.MainModule.MyApp.DefaultGroupName, read.GetValueAsString("GroupName"))
         Assert.Equal(CDate(device.GetValue("RegistrationDateTime")), CDate(read.GetValue("RegistrationDateTime")))
-        Assert.Equal({"RegistrationName", "GroupName", "HostAddress", "ModelName"}, second.ItemNameList.Cast(Of String)())
+        Assert.Equal({"RegistrationName", "GroupName", "HostAddress", "ModelName", "LocalFileName"}, second.ItemNameList.Cast(Of String)())
         Assert.Equal("Host address", second.ItemLabelTable("HostAddress"))
     End Sub
 

@@ -49,6 +49,32 @@ Public Class DevicePluginTests
     End Sub
 
     <Fact>
+    Public Sub DeviceKeptAsLocalFileIsListedAndOpensFromItWithoutAdministrator()
+        Dim context As New Bean("AppContext")
+        context.SetValue("AppSystemFolder", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Systemdata"))
+        context.SetValue("CoreDocumentFolder", NewFolder())
+        Dim exported As String = Path.Combine(NewFolder(), "exported.dat")
+        File.WriteAllText(exported, "device data")
+        ' The program makes its data folder at its start.
+        Directory.CreateDirectory(DRADEVIO.bt.psda.Core.DeviceManager.MainModule.MyApp.DataFolder)
+        Dim plugin As New CTestPlugin()
+        Using host As New FDeviceManager(context, New List(Of AbstractDevicePlugin) From {plugin})
+            Dim device As Bean = host.DeviceListManager.CreateNewDeviceBean()
+            device.SetValue("PluginName", GetType(CTestPlugin).FullName)
+            host.DeviceListManager.DeviceList.Add(device)
+            Dim localDevice As Bean = host.SaveLocalFile(device, exported)
+            Dim opened As String = Nothing
+            plugin.OnShown = Sub() If plugin.TargetDeviceManagementInfo.IsLocalFileManagement Then opened = File.ReadAllText(plugin.DataFolderPath & plugin.TargetDeviceManagementInfo.LocalFileName)
+
+            Assert.True(host.OpenDevice(localDevice, ""))
+            Assert.Equal("device data", opened)
+            File.Delete(plugin.DataFolderPath & plugin.TargetDeviceManagementInfo.LocalFileName)
+        End Using
+        Dim reread As New CDeviceListManager(context, New List(Of CPluginManifest))
+        Assert.Equal({"False", "True"}, reread.DeviceList.Select(Function(d) d.GetValueAsString("IsLocalFileManagement")))
+    End Sub
+
+    <Fact>
     Public Sub ExternalApplicationsOfTheRuntimeFolderStartWithTheDevice()
         Dim runtime As String = NewFolder()
         File.Copy(GetType(CTestLauncher).Assembly.Location, Path.Combine(runtime, "Host.Tests.dll"))

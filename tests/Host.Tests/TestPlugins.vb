@@ -4,7 +4,8 @@ Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
 
 ''' <summary>
 ''' Device plugins for the tests. The loader must skip the abstract one and find CTestPlugin,
-''' whose device window reports the device renamed and closes as soon as it is shown.
+''' whose device window reports the device renamed and closes as soon as it is shown. A local
+''' file is saved as a copy of the file given.
 ''' </summary>
 Public MustInherit Class CAbstractTestPlugin
     Inherits AbstractDevicePlugin
@@ -18,7 +19,8 @@ Public MustInherit Class CAbstractTestPlugin
         Return password = "admin"
     End Function
     Public Overrides Function SaveLocalFile(ByVal loadFilename As String, ByVal loadCryptoKey As String, ByVal saveFileName As String, ByVal saveCryptoKey As String) As Boolean
-        Return False
+        File.Copy(loadFilename, saveFileName)
+        Return True
     End Function
     Public Overrides Function SetMarketAreaDataSource(ByVal _targetCombobox As ComboBox) As ArrayList
         Return Nothing

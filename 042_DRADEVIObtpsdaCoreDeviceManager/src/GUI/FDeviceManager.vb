@@ -49,6 +49,7 @@ Namespace GUI
             deviceMenu.DropDownItems.Add("&Edit...", Nothing, AddressOf EditMenu_Click)
             deviceMenu.DropDownItems.Add("De&lete", Nothing, AddressOf DeleteMenu_Click)
             deviceMenu.DropDownItems.Add("&Network settings...", Nothing, AddressOf NetworkMenu_Click)
+            deviceMenu.DropDownItems.Add("Save as lo&cal file...", Nothing, AddressOf LocalFileMenu_Click)
             menu.Items.Add(deviceMenu)
             m_Launchers = CDevicePluginLoader.LoadExternalAppLaunchers(MyApp.PluginFolder)
             m_ExternalAppMenu.DropDownItems.Add("(none)").Enabled = False
@@ -83,6 +84,7 @@ Namespace GUI
         ''' <summary>
         ''' Opens the device in the window of its plugin (notes: lock, configure the plugin,
         ''' confirm the administrator, show the plugin's form, unlock). False when it did not open.
+        ''' A device kept as a local file has no administrator to confirm (the plugins refuse it).
         ''' </summary>
         Public Function OpenDevice(ByVal device As Bean, ByVal password As String) As Boolean
             Dim plugin As AbstractDevicePlugin = findPlugin(device)
@@ -101,8 +103,9 @@ Namespace GUI
             m_OpenDevice = device
             AddHandler plugin.OnChangeDeviceManagement, AddressOf plugin_ChangeDeviceManagement
             Try
-                preparePlugin(plugin, CConverter.BeanToDeviceManagement(device, m_DeviceListManager.DeviceList.IndexOf(device), plugin))
-                If Not plugin.ConfirmAdmin(password, Me) Then
+                Dim info As CDeviceManagementInfo = CConverter.BeanToDeviceManagement(device, m_DeviceListManager.DeviceList.IndexOf(device), plugin)
+                preparePlugin(plugin, info)
+                If Not info.IsLocalFileManagement AndAlso Not plugin.ConfirmAdmin(password, Me) Then
                     MessageBox.Show("The administrator could not be confirmed.", Text)
                     Return False
                 End If
@@ -112,7 +115,7 @@ Namespace GUI
                 End Using
                 ' The plugins that stamp the access dates declare NotifyLastAccessDate themselves; the base class has no such member.
                 If plugin.GetType().GetMethod("NotifyLastAccessDate") IsNot Nothing Then
-                    Dim info As CDeviceManagementInfo = plugin.TargetDeviceManagementInfo
+                    info = plugin.TargetDeviceManagementInfo
                     CObj(plugin).NotifyLastAccessDate(info)
                 End If
                 Return True
@@ -121,6 +124,28 @@ Namespace GUI
                 m_OpenDevice = Nothing
                 m_DeviceLockManager.UnlockDevice(lockObject)
             End Try
+        End Function
+
+        ''' <summary>
+        ''' Keeps the device's data that its plugin saved to a file (its File > Export) as a local file
+        ''' in the data folder, through the plugin's SaveLocalFile, and adds to the list a copy of the
+        ''' device managed from that file, which then opens from it. Nothing when the plugin did not save it.
+        ''' </summary>
+        Public Function SaveLocalFile(ByVal device As Bean, ByVal loadFileName As String) As Bean
+            Dim plugin As AbstractDevicePlugin = findPlugin(device)
+            If plugin Is Nothing Then Return Nothing
+            Dim localDevice As Bean = device.Copy()
+            localDevice.SetValue("Key", m_DeviceListManager.CreateNewDeviceBean().GetValueAsString("Key"))
+            localDevice.SetValue("IsLocalFileManagement", True)
+            localDevice.SetValue("LocalFileName", localDevice.GetValueAsString("Key") + ".dat")
+            preparePlugin(plugin, CConverter.BeanToDeviceManagement(localDevice, m_DeviceListManager.DeviceList.Count, plugin))
+            If Not plugin.SaveLocalFile(loadFileName, MyApp.CryptoKey, plugin.DataFolderPath + localDevice.GetValueAsString("LocalFileName"), MyApp.CryptoKey) Then
+                MessageBox.Show("The local file could not be saved.", Text)
+                Return Nothing
+            End If
+            m_DeviceListManager.DeviceList.Add(localDevice)
+            saveDeviceList()
+            Return localDevice
         End Function
 
         ''' <summary>
@@ -293,7 +318,7 @@ Namespace GUI
         Private Sub OpenMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles m_DeviceListView.ItemActivate
             Dim device As Bean = selectedDevice()
             If device Is Nothing Then Return
-            Dim password As String = FDeviceEdit.AskPassword(Me)
+            Dim password As String = If(Boolean.TrueString.Equals(device.GetValueAsString("IsLocalFileManagement")), "", FDeviceEdit.AskPassword(Me))
             If password IsNot Nothing Then OpenDevice(device, password)
         End Sub
 
@@ -326,6 +351,14 @@ Namespace GUI
             If device Is Nothing Then Return
             Using f As New FNetworkSetting(device)
                 f.ShowDialog(Me)
+            End Using
+        End Sub
+
+        Private Sub LocalFileMenu_Click(ByVal sender As Object, ByVal e As EventArgs)
+            Dim device As Bean = selectedDevice()
+            If device Is Nothing Then Return
+            Using dialog As New OpenFileDialog With {.Title = "The device's exported data"}
+                If dialog.ShowDialog(Me) = DialogResult.OK Then SaveLocalFile(device, dialog.FileName)
             End Using
         End Sub
 

@@ -43,6 +43,8 @@ Namespace Utility
             info.SysObjectId = device.GetValueAsString("SysObjectId")
             info.FWVersion = device.GetValueAsString("FWVersion")
             info.MarketArea = device.GetValueAsString("MarketArea")
+            info.IsLocalFileManagement = Boolean.TrueString.Equals(device.GetValueAsString("IsLocalFileManagement"))
+            info.LocalFileName = device.GetValueAsString("LocalFileName")
             For Each func As CEnumDefine.EFunction In [Enum].GetValues(GetType(CEnumDefine.EFunction)).Cast(Of CEnumDefine.EFunction)().Distinct()
                 info.LoadConfigList.Add(New PluginDeviceManagement.CLoadConfig(func) With {.CanOperate = plugin.CanOperateFunctionEx(func, info.SysObjectId) OrElse plugin.CanOperateFunction(func, info.SysObjectId)})
                 info.AccessPermissionList.Add(New PluginDeviceManagement.CAccessPermission(func, True))
