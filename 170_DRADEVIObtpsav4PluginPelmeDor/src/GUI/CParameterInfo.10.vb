@@ -13,7 +13,7 @@ Partial Public Class CParameterInfo
     ''' UserAuth text and TitleSetting shows the UserAuthAndTrack text. TextSetting and unknown
     ''' modes show an empty string.
     ''' </summary>
-    Public Function GetAuthModeDisplayExpression_MideVan(ByVal objAuthSetting As CAuthSetting) As String
+    Public Function GetAuthModeDisplayExpression_MideVan(ByVal objAuthSetting As DataObjectV62.Device.UserAuth.CAuthSetting) As String
         Select Case objAuthSetting.SimpleAuthenticateMode_MideVan
             Case CAuthSetting.EAuthModeSimple_MideVan.None
                 Return CResource.GetResource("AuthModeSimple_None", "", "")
@@ -77,7 +77,7 @@ Partial Public Class CParameterInfo
     ''' <param name="objAuthSetting">認証設定</param>
     ''' <returns>ユーザー設定有りならtrue</returns>
     ''' <remarks></remarks>
-    Public Function DoUserSetting(ByVal objAuthSetting As CAuthSetting) As Boolean
+    Public Function DoUserSetting(ByVal objAuthSetting As DataObjectV62.Device.UserAuth.CAuthSetting) As Boolean
 
         ' Only UserAuth and UserAuthAndTrack have user settings. Every other value, including ones
         ' not listed, returns False.
@@ -109,7 +109,7 @@ Partial Public Class CParameterInfo
     ''' <param name="objAuthSetting">認証設定</param>
     ''' <returns>ユーザー設定有りならtrue</returns>
     ''' <remarks></remarks>
-    Public Function DoUserSetting_MideVan(ByVal objAuthSetting As CAuthSetting) As Boolean
+    Public Function DoUserSetting_MideVan(ByVal objAuthSetting As DataObjectV62.Device.UserAuth.CAuthSetting) As Boolean
 
         ' In the MideVan set, user settings also apply to all department code, program key and title
         ' modes. TextSetting and unlisted modes such as ExtServerAuth return False.
@@ -153,7 +153,7 @@ Partial Public Class CParameterInfo
     ''' <param name="objAuthSetting">認証設定</param>
     ''' <returns>サーバーの場合true</returns>
     ''' <remarks></remarks>
-    Public Function IsServerSetting(ByVal objAuthSetting As CAuthSetting) As Boolean
+    Public Function IsServerSetting(ByVal objAuthSetting As DataObjectV62.Device.UserAuth.CAuthSetting) As Boolean
 
         ' UserAuth and the account track department code modes count as server settings, as well
         ' as the three server modes.
@@ -178,7 +178,7 @@ Partial Public Class CParameterInfo
     ''' <param name="objAuthDeviceSetting">認証装置設定</param>
     ''' <returns>LDAPサーバー設定の場合true</returns>
     ''' <remarks></remarks>
-    Public Function DoAuthLdapServerSetting(ByVal objAuthSetting As CAuthSetting _
+    Public Function DoAuthLdapServerSetting(ByVal objAuthSetting As DataObjectV62.Device.UserAuth.CAuthSetting _
                                                 , ByVal objAuthDeviceSetting As CAuthDeviceSetting) As Boolean
         ' An LDAP server setting needs both a server-type mode and the device auth method
         ' "CardAuth". A matching mode alone returns False.
@@ -209,7 +209,7 @@ Partial Public Class CParameterInfo
     ''' <param name="objAuthSetting">認証設定</param>
     ''' <returns>応援印刷の場合true</returns>
     ''' <remarks></remarks>
-    Public Function DoPrintEasyAuthentication(ByVal objAuthSetting As CAuthSetting) As Boolean
+    Public Function DoPrintEasyAuthentication(ByVal objAuthSetting As DataObjectV62.Device.UserAuth.CAuthSetting) As Boolean
 
         ' This uses the same set of modes as the LDAP check, but it depends on the print easy
         ' authentication flag instead of the card method.
@@ -238,7 +238,7 @@ Partial Public Class CParameterInfo
     ''' <param name="objAuthSetting">認証設定</param>
     ''' <returns>トラック設定を行う場合true、しない場合false</returns>
     ''' <remarks></remarks>
-    Public Function DoTrackSetting(ByVal objAuthSetting As CAuthSetting) As Boolean
+    Public Function DoTrackSetting(ByVal objAuthSetting As DataObjectV62.Device.UserAuth.CAuthSetting) As Boolean
 
         ' UserAuth alone has no track settings. AccountTrackReadOnlyDepartmentCode and unlisted
         ' values also return False.
@@ -270,7 +270,7 @@ Partial Public Class CParameterInfo
     ''' <param name="objAuthSetting">認証設定</param>
     ''' <returns>トラック設定を行う場合true、しない場合false</returns>
     ''' <remarks></remarks>
-    Public Function DoTrackSetting_MideVan(ByVal objAuthSetting As CAuthSetting) As Boolean
+    Public Function DoTrackSetting_MideVan(ByVal objAuthSetting As DataObjectV62.Device.UserAuth.CAuthSetting) As Boolean
 
         ' The read-only department code modes and ProgramKeySetting are not listed, so they get no
         ' track settings. TitleSetting and the modes that change department codes do.
@@ -309,7 +309,7 @@ Partial Public Class CParameterInfo
     ''' <param name="objAuthMode">認証モード</param>
     ''' <returns>認証設定を行う場合true、しない場合false</returns>
     ''' <remarks></remarks>
-    Public Function DoAuthSetting(ByVal objAuthSetting As CAuthSetting, ByVal objAuthMode As CAuthMode) As Boolean
+    Public Function DoAuthSetting(ByVal objAuthSetting As DataObjectV62.Device.UserAuth.CAuthSetting, ByVal objAuthMode As CAuthMode) As Boolean
 
         Select Case objAuthSetting.SimpleAuthenticateMode_MideVan
             Case CAuthSetting.EAuthModeSimple_MideVan.None
@@ -355,7 +355,7 @@ Partial Public Class CParameterInfo
     ''' <param name="objAuthMode">認証モード</param>
     ''' <returns>認証設定を行う場合true、しない場合false</returns>
     ''' <remarks></remarks>
-    Public Function DoAuthSetting_MideVan(ByVal objAuthSetting As CAuthSetting, ByVal objAuthMode As CAuthMode) As Boolean
+    Public Function DoAuthSetting_MideVan(ByVal objAuthSetting As DataObjectV62.Device.UserAuth.CAuthSetting, ByVal objAuthMode As CAuthMode) As Boolean
 
         ' This matches DoAuthSetting except for two points: ExtServerAuth is True here, and
         ' unlisted modes are decided by objAuthMode.AuthType instead of defaulting to True.

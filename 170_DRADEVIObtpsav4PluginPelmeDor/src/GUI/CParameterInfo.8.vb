@@ -1,7 +1,5 @@
 Imports DRADEVIO.bt.psa.v4.DataObjectV62
-Imports DRADEVIO.bt.psa.v4.DataObjectV53
 Imports DRADEVIO.bt.psa.v4.DataObjectInterface
-Imports DRADEVIO.bt.psa.v4.DataObjectV55
 Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.Main
 Imports System.Web.Services.Protocols
 Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.CInterface

@@ -1,4 +1,4 @@
-' Plug-ins 171, 169, 174, 176, 005 and 008 compile this file too, with ICARUSPH10PLUGIN, GSMIOPPH10PLUGIN, IT5PH33PLUGIN, IT5PH42PLUGIN, CTRAPH10MR2PLUGIN or CTRSPH10MR2PLUGIN defined.
+' Plug-ins 171, 169, 174, 176, 005, 008 and 170 compile this file too, with ICARUSPH10PLUGIN, GSMIOPPH10PLUGIN, IT5PH33PLUGIN, IT5PH42PLUGIN, CTRAPH10MR2PLUGIN, CTRSPH10MR2PLUGIN or PELMEDOR defined.
 Imports System.IO
 
 Namespace Library
@@ -26,6 +26,8 @@ Namespace Library
         Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.Plugin.CtrAPh10MR2Plugin."
 #ElseIf CTRSPH10MR2PLUGIN Then
         Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.Plugin.CtrSPh10MR2Plugin."
+#ElseIf PELMEDOR Then
+        Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.Plugin.PelmeDor."
 #Else
         Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin."
 #End If

@@ -106,7 +106,7 @@ Namespace GUI.Main.AuthRestore
         ''' キャンセルボタンのキャプション
         ''' </summary>
         ''' -----------------------------------------------------------------------------
-        Public ReadOnly Property CaptionCancel() As String
+        Public ReadOnly Property CaptionCancel() As String Implements IWizardPanel.CaptionCancel
             Get
                 Return ""
             End Get
@@ -140,7 +140,7 @@ Namespace GUI.Main.AuthRestore
         ''' キャンセルボタン押下許可
         ''' </summary>
         ''' -----------------------------------------------------------------------------
-        Public ReadOnly Property EnableCancel() As Boolean
+        Public ReadOnly Property EnableCancel() As Boolean Implements IWizardPanel.EnableCancel
             Get
                 Return False
             End Get

@@ -7,7 +7,7 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth
 Namespace GUI.Main.ChangeAuthMode
     Public Class ChangeAuthModeWriteStartPanel
         Inherits System.Windows.Forms.UserControl
-        Implements GUI.Main.IWizardPanel
+        Implements IWizardPanel
 
         ''' <summary>
         ''' This runs on Load and writes into m_WizardSetting.Device.DeviceData, so WizardSetting
@@ -260,7 +260,7 @@ Namespace GUI.Main.ChangeAuthMode
                 Return True
             End Get
         End Property
-        Public Event OnNextEvent(ByVal _WizardSetting As CWizardSetting, ByVal strMessageBoxTaitle As String) Implements IWizardPanel.OnNextEvent
+        Public Event OnNextEvent(ByVal bIsFinal As Boolean) Implements IWizardPanel.OnNextEvent
 
         Private m_WizardSetting As CWizardSetting
         Public Property WizardSetting() As CWizardSetting Implements IWizardPanel.WizardSetting
@@ -271,7 +271,7 @@ Namespace GUI.Main.ChangeAuthMode
                 m_WizardSetting = value
             End Set
         End Property
-        Public Event OnButtonEnableChanged(ByVal _EnableBack As Boolean, ByVal _EnableNext As Boolean, ByVal _EnableCancel As Boolean) Implements IWizardPanel.OnButtonEnableChanged
+        Public Event OnButtonEnableChanged() Implements IWizardPanel.OnButtonEnableChanged
 
         Private m_ListViewControl As Global.DRADEVIO.bt.psa.v2.Library.GUI.ListViewLibrary.CListViewControl
     End Class

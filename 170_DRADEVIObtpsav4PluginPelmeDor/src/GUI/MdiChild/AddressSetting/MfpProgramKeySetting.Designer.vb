@@ -1,6 +1,6 @@
 Namespace GUI.MdiChild.AddressSetting
 Partial Public Class MfpProgramKeySetting
-    Inherits DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AddressSetting.AbstractMfpView
+    Inherits AbstractMfpView
 
     'Form overrides dispose to clean up the component list.
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

@@ -1,6 +1,6 @@
 Namespace GUI.MdiChild.AuthSetting
 Partial Class MfpTrackSetting
-    Inherits DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AuthSetting.AbstractMfpView
+    Inherits AbstractMfpView
 
     'UserControl はコンポーネント一覧に後処理を実行するために dispose をオーバーライドします。
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

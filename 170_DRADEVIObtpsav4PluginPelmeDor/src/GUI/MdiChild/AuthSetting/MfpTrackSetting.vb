@@ -10,7 +10,7 @@ Namespace GUI.MdiChild.AuthSetting
 ''' are derived by comparing against the DeviceDataB02 baseline.
 ''' </summary>
 Public Class MfpTrackSetting
-    Inherits DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AuthSetting.AbstractMfpView
+    Inherits AbstractMfpView
 
 #Region "Member Private"
     Private myMessageBox As DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Library.CMessageBox
@@ -874,7 +874,7 @@ Public Class MfpTrackSetting
     ''' Default property over the working TrackCollection. Setting it replaces the whole item at
     ''' that index.
     ''' </summary>
-    Private Default Property GetObject( _
+    Private Property GetObject( _
     ByVal intObjectIndex As Integer _
     ) As DataObjectV62.Device.UserAuth.CTrackInfo
         Get

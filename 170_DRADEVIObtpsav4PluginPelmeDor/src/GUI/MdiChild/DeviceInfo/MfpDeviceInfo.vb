@@ -9,7 +9,7 @@ Namespace GUI.MdiChild.DeviceInfo
 ''' </summary>
 ''' <remarks></remarks>
 Public Class MfpDeviceInfo
-    Inherits DeviceInfo.AbstractMfpView
+    Inherits AbstractMfpView
 
     ''' <summary>
     ''' コンストラクタ

@@ -1,6 +1,6 @@
 Option Strict On
 Option Explicit On
-Namespace GUI.Setting.Address.UserControl
+Namespace GUI.Setting.Authentication.UserControl
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class UCtlIconListAuth
     Inherits System.Windows.Forms.UserControl

@@ -1,7 +1,7 @@
 Option Strict On
 Option Explicit On 
 
-Namespace GUI.Setting.Address.UserControl
+Namespace GUI.Setting.Authentication.UserControl
 Partial Public Class UCtlIconListAuth
     Inherits System.Windows.Forms.UserControl
 

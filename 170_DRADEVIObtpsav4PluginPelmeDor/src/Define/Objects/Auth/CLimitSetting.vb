@@ -1,0 +1,22 @@
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Define.Objects.Defines.Parameter
+
+Namespace Define.Objects.Auth
+    ''' <summary>The definition of one output limit: the limit value.</summary>
+    Public Class CLimitDefine
+        Public Property Limit() As New CDefineItem
+    End Class
+
+    ''' <summary>The definitions of a track's output limits.</summary>
+    Public Class CTrackSetting
+        Public Property TotalPrint() As New CLimitDefine
+        Public Property ColorPrint() As New CLimitDefine
+        Public Property BwPrint() As New CLimitDefine
+    End Class
+
+    ''' <summary>The definitions of a user's output limits.</summary>
+    Public Class CAuthUserSetting
+        Public Property TotalPrint() As New CLimitDefine
+        Public Property ColorPrint() As New CLimitDefine
+        Public Property BwPrint() As New CLimitDefine
+    End Class
+End Namespace

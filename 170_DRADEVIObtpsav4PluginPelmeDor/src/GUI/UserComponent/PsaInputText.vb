@@ -1,0 +1,55 @@
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Define.Objects.Defines.Parameter
+
+Namespace GUI.UserComponent
+    ''' <summary>
+    ''' Text input of the setting windows: InitControl takes the item's definition (its maximum
+    ''' length) and marks a necessary item's label.
+    ''' </summary>
+    Public Class PsaInputText
+        Inherits System.Windows.Forms.TextBox
+
+        ''' <summary>What the input takes.</summary>
+        Public Enum ControlType
+            Necessary
+            Number
+            AlphaNum
+            Address
+            ctComboBoxStyle
+        End Enum
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal container As System.ComponentModel.IContainer)
+            container.Add(Me)
+        End Sub
+
+        ''' <summary>The note shown beside the input (set by the designer).</summary>
+        Public Property SupplementText() As String = ""
+
+        ''' <summary>True when the text is shown but cannot be changed.</summary>
+        Public Property TextReadOnly() As Boolean
+            Get
+                Return Me.ReadOnly
+            End Get
+            Set(ByVal value As Boolean)
+                Me.ReadOnly = value
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' Sets the input from its definition; a necessary item shows the necessary mark beside its
+        ''' title label.
+        ''' </summary>
+        Public Sub InitControl(ByVal objDefine As CDefineItem, ByVal enmType As ControlType, ByVal objTitle As Label, ByVal objLabelNecessary As Label, ByVal objToolTip As ToolTip)
+            Dim intMax As Integer
+            If objDefine IsNot Nothing AndAlso Integer.TryParse(objDefine.MaxLength, intMax) AndAlso intMax > 0 Then
+                Me.MaxLength = intMax
+            End If
+            If enmType = ControlType.Necessary AndAlso objLabelNecessary IsNot Nothing AndAlso objTitle IsNot Nothing Then
+                objTitle.Text = objLabelNecessary.Text & objTitle.Text
+            End If
+        End Sub
+
+    End Class
+End Namespace
