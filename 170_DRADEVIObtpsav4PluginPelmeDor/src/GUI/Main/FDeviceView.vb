@@ -213,6 +213,22 @@ Namespace GUI.Main
             If tvwFunction.Nodes.Count > 0 Then tvwFunction.SelectedNode = tvwFunction.Nodes(0)
         End Sub
 
+        ''' <summary>
+        ''' Whether the tree holds the LDAP auth-server and print-easy pages, whose settings
+        ''' CParameterInfo checks only then.
+        ''' </summary>
+        Public ReadOnly Property ExistsAuthLdapSetingNode() As Boolean
+            Get
+                Return HasView(CPelmeDorTypes.FunctionTreeNodeType.AuthLdapServerSetting)
+            End Get
+        End Property
+
+        Public ReadOnly Property ExsitPrintEasySettingNode() As Boolean
+            Get
+                Return HasView(CPelmeDorTypes.FunctionTreeNodeType.PrintEasyAuthentication)
+            End Get
+        End Property
+
         Private Shared Function HasView(ByVal nodeType As CPelmeDorTypes.FunctionTreeNodeType) As Boolean
             Select Case nodeType
                 Case CPelmeDorTypes.FunctionTreeNodeType.DeviceSystemType, _
@@ -346,7 +362,7 @@ Namespace GUI.Main
         Private Sub ImportFromFile(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileImportFromFile.Click
             Dim import As New FileIO.CFileImport(Me)
             Dim device As DataObjectV62.CDevice = Me.TargetDevice
-            If import.ExecuteImportAddress(device, Me.TargetDeviceManagementInfo, m_Plugin.HelpFolderPath, Now.ToString) Then
+            If import.ExecuteImportAddress(device, Me.TargetDeviceManagementInfo, m_Plugin.HelpFolderPath, Now.ToString, device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Security.IsPkiMode) Then
                 Me.TargetDevice = device
                 BuildFunctionTree()
             ElseIf Not import.UserCancel Then
@@ -370,7 +386,7 @@ Namespace GUI.Main
                 End If
                 Return
             End If
-            Dim control As New AuthRestore.AuthRestoreControl(Me.TargetDeviceManagementInfo, device, Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath, import.bDeviceConflict, import.CanUseAuthDevice)
+            Dim control As New AuthRestore.AuthRestoreControl(Me.TargetDeviceManagementInfo, device, Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath, import.bDeviceConflict, import.CanUseAuthDevice, False, Me.TargetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.SystemPermanentSetting.KeyMode = "VendorKM")
             If Not control.Execute() Then Return
             Me.TargetDeviceManagementInfo = control.ResultManagementInfo
             LoadDevice()

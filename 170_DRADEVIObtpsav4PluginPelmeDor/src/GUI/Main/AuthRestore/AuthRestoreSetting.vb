@@ -21,5 +21,6 @@ Namespace GUI.Main.AuthRestore
         Public DeviceConflict As Boolean
         Public EnableAuthDevice As Boolean
         Public CanRestoreUserAuthData As Boolean = True
+        Public IsDeviceVendorKM As Boolean
     End Class
 End Namespace

@@ -21,6 +21,9 @@ Namespace GUI.Main.AuthRestore
         Private m_Page As IWizardPanel
 
         Public Property AuthRestoreSetting() As AuthRestoreSetting
+        ''' <summary>The device's key mode is VendorKM: the confirm page refuses a restore with tracks.</summary>
+        Public Property IsVendorKM() As Boolean
+        Public Property CanIpfilterNow() As Boolean
 
         Public Sub New(ByVal _HelpFolderPath As String)
             m_HelpFolderPath = _HelpFolderPath
@@ -43,6 +46,7 @@ Namespace GUI.Main.AuthRestore
 
         Protected Overrides Sub OnLoad(ByVal e As EventArgs)
             MyBase.OnLoad(e)
+            Me.AuthRestoreSetting.IsDeviceVendorKM = Me.IsVendorKM
             Dim confirm As New AuthRestoreConfirmPanel
             confirm.AuthRestoreSetting = Me.AuthRestoreSetting
             ShowPage(confirm)
