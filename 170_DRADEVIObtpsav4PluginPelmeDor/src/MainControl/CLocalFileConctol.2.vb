@@ -428,7 +428,7 @@ Namespace MainControl
                 For i As Integer = 1 To 2000
                     Dim target As New DataObjectV62.Device.Address.CAbbr()
                     target.AbbrNo = i.ToString("D3")
-                    target.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.AbbrDefaultSetting
+                    target.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     .AbbrCollection.Add(target.Copy)
                 Next
 
@@ -436,7 +436,7 @@ Namespace MainControl
                 For j As Integer = 1 To 100
                     Dim target As New DataObjectV62.Device.Address.CGroupAbbr()
                     target.GroupAbbrNo = j.ToString("D3")
-                    target.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.AbbrDefaultSetting
+                    target.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     .GroupAbbrCollection.Add(target.Copy)
                 Next
 
@@ -446,7 +446,7 @@ Namespace MainControl
                 For k As Integer = 1 To 400
                     Dim target As New DataObjectV62.Device.Address.CProgramKey()
                     target.KeyNo = k.ToString("D3")
-                    target.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.AbbrDefaultSetting
+                    target.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     .ProgramKeyCollection.Add(target.Copy)
                 Next
 
@@ -462,7 +462,7 @@ Namespace MainControl
                     target.Index = m.ToString()
                     target.Name = String.Concat("PAGE", m.ToString())
                     target.IsEntry = True
-                    target.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.CollectionChange
+                    target.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
 
                     .ProgramPageNameInf.ProgramPageNameList.Add(target.Copy)
                 Next

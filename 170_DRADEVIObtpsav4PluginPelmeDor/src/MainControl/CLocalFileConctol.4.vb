@@ -40,7 +40,7 @@ Namespace MainControl
                 ' After that pass, entries needing a box would no longer match these cases.
                 Dim abbr As Device.Address.CAbbr = _Device.DeviceData.Address.AbbrCollection(i)
                 Select Case abbr.EditFlag
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoneEdit, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
                         'BoxIDの更新
                         If abbr.SendConfiguration.AddressInfo.SendMode = "Box" Then
                             ' A box is created only when a Box-mode entry has no BoxID. An entry
@@ -67,7 +67,7 @@ Namespace MainControl
             For i As Integer = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1 Step +1
                 Dim group As Device.Address.CProgramKey = _Device.DeviceData.Address.ProgramKeyCollection(i)
                 Select Case group.EditFlag
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoneEdit, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
                         'BoxIDの更新
                         If group.SendConfiguration.AddressInfo.SendMode = "Box" Then
                             If group.SendConfiguration.AddressInfo.BoxMode.BoxID Is Nothing _
@@ -96,20 +96,20 @@ Namespace MainControl
                 ' not only the edited entries.
                 Dim abbr As Device.Address.CAbbr = _Device.DeviceData.Address.AbbrCollection(i)
                 Select Case abbr.EditFlag
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoneEdit, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
-                        abbr.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modify
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
+                        abbr.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
                         BT.psa.v4.Plugin.PelmeDor.Utility.CAddressSetting.UpdateSmbData(abbr.SendConfiguration.AddressInfo)
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
                         ' A deleted entry is replaced by a blank one that keeps only AbbrNo and is
                         ' flagged Hidden. The slot and its number stay in place while the content
                         ' is dropped.
                         Dim a As Device.Address.CAbbr = New Device.Address.CAbbr()
                         a.AbbrNo = abbr.AbbrNo
-                        a.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Hidden
+                        a.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         abbr = a
 
                     ' Hidden entries are left exactly as they are.
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Hidden
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
                 ' The write-back is needed because the Delete case replaced abbr with a new
                 ' object.
@@ -120,16 +120,16 @@ Namespace MainControl
             For i As Integer = 0 To _Device.DeviceData.Address.GroupAbbrCollection.Count - 1 Step +1
                 Dim groupAbbr As DataObjectV62.Device.Address.CGroupAbbr = _Device.DeviceData.Address.GroupAbbrCollection(i)
                 Select Case groupAbbr.EditFlag
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoneEdit, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
-                        groupAbbr.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
+                        groupAbbr.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
                         ' As with abbreviations, only the group number survives a delete.
                         Dim newGroupAbbr As DataObjectV62.Device.Address.CGroupAbbr = New DataObjectV62.Device.Address.CGroupAbbr()
                         newGroupAbbr.GroupAbbrNo = groupAbbr.GroupAbbrNo
-                        newGroupAbbr.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Hidden
+                        newGroupAbbr.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         groupAbbr = newGroupAbbr
 
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Hidden
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
                 _Device.DeviceData.Address.GroupAbbrCollection.Item(i) = groupAbbr
             Next
@@ -138,17 +138,17 @@ Namespace MainControl
             For i As Integer = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1 Step +1
                 Dim group As Device.Address.CProgramKey = _Device.DeviceData.Address.ProgramKeyCollection(i)
                 Select Case group.EditFlag
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoneEdit, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
-                        group.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modify
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
+                        group.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
                         BT.psa.v4.Plugin.PelmeDor.Utility.CAddressSetting.UpdateSmbData(group.SendConfiguration.AddressInfo)
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
                         ' Only KeyNo survives a delete. The old send configuration is not carried
                         ' over.
                         Dim newGroup As Device.Address.CProgramKey = New Device.Address.CProgramKey()
                         newGroup.KeyNo = group.KeyNo
-                        newGroup.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Hidden
+                        newGroup.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         group = newGroup
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Hidden
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
                 _Device.DeviceData.Address.ProgramKeyCollection.Item(i) = group
             Next
@@ -157,14 +157,14 @@ Namespace MainControl
             For i As Integer = 0 To _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Count - 1 Step +1
                 Dim initial As Device.Address.Parameter.CProgramPageName = _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(i)
                 Select Case initial.EditFlag
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoneEdit, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
-                        initial.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
+                        initial.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Dim newInitial As Device.Address.Parameter.CProgramPageName = New Device.Address.Parameter.CProgramPageName()
                         newInitial.Index = initial.Index
-                        newInitial.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Hidden
+                        newInitial.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         initial = newInitial
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Hidden
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
                 _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Item(i) = initial
             Next
@@ -173,45 +173,45 @@ Namespace MainControl
             With _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan
                 For i As Integer = 0 To .SubjectSettingList.Count - 1 Step +1
                     Select Case .SubjectSettingList(i).EditFlag
-                        Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoneEdit, _
-                             BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
-                            .SubjectSettingList(i).EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modify
-                        Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
+                            .SubjectSettingList(i).EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' Only the subject entries also have Entry set to "False" before their
                             ' data is cleared.
                             .SubjectSettingList(i).Entry = Boolean.FalseString
                             .SubjectSettingList(i).ClearData()
-                            .SubjectSettingList(i).EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Hidden
+                            .SubjectSettingList(i).EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     End Select
                 Next
                 For i As Integer = 0 To .ContentSettingList.Count - 1 Step +1
                     Select Case .ContentSettingList(i).EditFlag
-                        Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoneEdit, _
-                             BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
-                            .ContentSettingList(i).EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modify
-                        Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
+                            .ContentSettingList(i).EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
                             .ContentSettingList(i).ClearData()
-                            .ContentSettingList(i).EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Hidden
+                            .ContentSettingList(i).EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     End Select
                 Next
                 For i As Integer = 0 To .PrefixSettingList.Count - 1 Step +1
                     Select Case .PrefixSettingList(i).EditFlag
-                        Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoneEdit, _
-                             BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
-                            .PrefixSettingList(i).EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modify
-                        Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
+                            .PrefixSettingList(i).EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
                             .PrefixSettingList(i).ClearData()
-                            .PrefixSettingList(i).EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Hidden
+                            .PrefixSettingList(i).EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     End Select
                 Next
                 For i As Integer = 0 To .SuffixSettingList.Count - 1 Step +1
                     Select Case .SuffixSettingList(i).EditFlag
-                        Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoneEdit, _
-                             BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
-                            .SuffixSettingList(i).EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modify
-                        Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
+                            .SuffixSettingList(i).EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
                             .SuffixSettingList(i).ClearData()
-                            .SuffixSettingList(i).EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Hidden
+                            .SuffixSettingList(i).EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     End Select
                 Next
             End With
@@ -220,7 +220,7 @@ Namespace MainControl
             BT.psa.v4.Plugin.PelmeDor.Utility.CAuthSetting.UpdateSmbData(_Device.DeviceData.Authentication.AuthSetting)
             ' The flag is set after UpdateSmbData, so the whole auth setting is written as
             ' modified.
-            _Device.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modify
+            _Device.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
 
             '認証プリント設定をAdminDeviceSetting.PermanentSetting.AuthDeviceSetting.PrinterJobStoreModeにも保存する
             If _Device.DeviceData.Authentication.AuthSetting.AuthAndPrintSetting.IsAuthAndPrintEnable Then
@@ -231,10 +231,10 @@ Namespace MainControl
             End If
 
             '認証サーバーの情報
-            _Device.DeviceData.Authentication.AuthSetting.ServerEditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modify
+            _Device.DeviceData.Authentication.AuthSetting.ServerEditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
 
             '認証データ検索の編集フラグは修正する
-            _Device.DeviceData.Authentication.AuthSetting.AuthDataSearch.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modify
+            _Device.DeviceData.Authentication.AuthSetting.AuthDataSearch.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
 
 
             'ユーザー情報を一新する。
@@ -245,7 +245,7 @@ Namespace MainControl
             For i As Integer = _Device.DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
                 Dim user As Device.UserAuth.CUserInfo = _Device.DeviceData.Authentication.UserCollection.Item(i)
                 Select Case user.EditFlag
-                    Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete '削除されるユーザー
+                    Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted '削除されるユーザー
                         If user.AuthUserSetting.BoxOperation = "Delete" Then
                             ' Hashtable.Add throws ArgumentException on a duplicate key. Two
                             ' deleted users with the same AuthNo would stop the save here.
@@ -316,7 +316,7 @@ Namespace MainControl
                     Dim user As Device.UserAuth.CUserInfo = _Device.DeviceData.Authentication.UserCollection.Item(i)
 
                     Select Case user.EditFlag
-                        Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
                             Dim newBoxInfo As New Device.Box.CBoxInfo
                             If _BoxNameToUserName Then
                                 newBoxInfo.ComInf.BoxName = user.AuthUserSetting.UserName
@@ -340,11 +340,11 @@ Namespace MainControl
             For i As Integer = _Device.DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
                 Dim user As Device.UserAuth.CUserInfo = _Device.DeviceData.Authentication.UserCollection.Item(i)
                 Select Case user.EditFlag
-                    Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add, _
-                            BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                            BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoneEdit
+                    Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                            BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                        user.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modify
+                        user.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
                         '生体認証ユーザーのユーザー認証データ
                         If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.IsBiometric() _
                             AndAlso Not user.UserAuthData.AuthData Is Nothing _
@@ -367,7 +367,7 @@ Namespace MainControl
                             user.UserAuthData.AuthNo = user.AuthUserSetting.AuthNo
                             user.AuthUserSetting.CardAuthData = "Exist"
                         End If
-                    Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
                 End Select
                 _Device.DeviceData.Authentication.UserCollection.Item(i) = user
             Next
@@ -379,7 +379,7 @@ Namespace MainControl
             For i As Integer = _Device.DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
                 Dim track As Device.UserAuth.CTrackInfo = _Device.DeviceData.Authentication.TrackCollection.Item(i)
                 Select Case track.EditFlag
-                    Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
                         If Not track.TrackSetting.TrackName Is Nothing AndAlso track.TrackSetting.TrackName.Length > 0 Then
                             trackNameList.Add(track.TrackSetting.TrackName)
                         End If
@@ -399,12 +399,12 @@ Namespace MainControl
             For i As Integer = _Device.DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
                 Dim track As Device.UserAuth.CTrackInfo = _Device.DeviceData.Authentication.TrackCollection.Item(i)
                 Select Case track.EditFlag
-                    Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add, _
-                            BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                            BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoneEdit
-                        track.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modify
+                    Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                            BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
+                        track.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                    Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
                 End Select
                 _Device.DeviceData.Authentication.TrackCollection.Item(i) = track
             Next
@@ -418,16 +418,16 @@ Namespace MainControl
                 Dim authServer As Device.UserAuth.Parameter.CAuthenticationServerInfo = _Device.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i)
                 Select Case authServer.EditFlag
                     ' Every remaining server is marked as in use and written as Modify.
-                    Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add, BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modify, BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoneEdit
-                        authServer.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modify
+                    Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended, BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified, BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
+                        authServer.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
                         authServer.IsEntryInfo = True
-                    Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
                         ' A deleted server keeps only its Index. IsEntryInfo False and the Hidden
                         ' flag leave the slot empty.
                         Dim newAuthServer As New Device.UserAuth.Parameter.CAuthenticationServerInfo()
                         newAuthServer.Index = authServer.Index
                         newAuthServer.IsEntryInfo = False
-                        newAuthServer.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Hidden
+                        newAuthServer.EditFlag = BT.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         authServer = newAuthServer
                 End Select
                 _Device.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i) = authServer

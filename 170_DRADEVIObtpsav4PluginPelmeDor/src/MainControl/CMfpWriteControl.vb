@@ -133,7 +133,7 @@ Namespace MainControl
 #Region "機器情報データ事前処理"
 
         ''' <summary>
-        ''' Only entries flagged Update or Initialize are touched. Empty collections skip their
+        ''' Only entries flagged Modified or Appended are touched. Empty collections skip their
         ''' loops.
         ''' </summary>
         Private Sub preConvertData(ByVal targetData As Device.CDeviceData)
@@ -145,8 +145,8 @@ Namespace MainControl
                 Dim _EditFlag As v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag = _
                 targetData.Address.AbbrCollection(_Index).EditFlag
 
-                If (_EditFlag = v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Update) OrElse
-                        (_EditFlag = v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Initialize) Then
+                If (_EditFlag = v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified) OrElse
+                        (_EditFlag = v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended) Then
                     'アドレス帳共通SMB検証チェック
                     'CommonIF検証を行う
                     Utility.CAddressSetting.UpdateSmbData(targetData.Address.AbbrCollection(_Index).SendConfiguration.AddressInfo)
@@ -160,8 +160,8 @@ Namespace MainControl
                 Dim _EditFlag As v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag = _
                 targetData.Address.ProgramKeyCollection(_Index).EditFlag
 
-                If (_EditFlag = v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Update) OrElse _
-                        (_EditFlag = v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Initialize) Then
+                If (_EditFlag = v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified) OrElse _
+                        (_EditFlag = v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended) Then
                     'プログラムキー共通SMB検証チェック
                     'CommonIF検証を行う
                     Utility.CAddressSetting.UpdateSmbData(targetData.Address.ProgramKeyCollection(_Index).SendConfiguration.AddressInfo)
@@ -170,7 +170,7 @@ Namespace MainControl
             Next
 
             '認証SMB検証チェック
-            If targetData.Authentication.AuthSetting.EditFlag = v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Initialize Then
+            If targetData.Authentication.AuthSetting.EditFlag = v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified Then
                 'スキャン認証
                 Utility.CAuthSetting.UpdateSmbData(targetData.Authentication.AuthSetting)
             End If

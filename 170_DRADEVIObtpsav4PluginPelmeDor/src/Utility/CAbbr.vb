@@ -144,7 +144,7 @@ Namespace Utility
                         ' The same error string is reused, since Validator clears it on every
                         ' call.
                         If Validator(objAbbr, strErrorResource, sUseBoxID, devDate, IsPrefixSuffix) = False Then
-                            .EditFlag = v40Device.Device.Common.CEnumDefine.EEditFlag.Error
+                            .EditFlag = v40Device.Device.Common.CEnumDefine.EEditFlag.OnError
                         End If
                     End If
                 End With
@@ -258,9 +258,9 @@ Namespace Utility
 
             For Each objAbbr In objAbbrCollection
                 Select Case objAbbr.EditFlag
-                    Case v40Device.Device.Common.CEnumDefine.EEditFlag.None, _
-                         v40Device.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                         v40Device.Device.Common.CEnumDefine.EEditFlag.Save
+                    Case v40Device.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         v40Device.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                         v40Device.Device.Common.CEnumDefine.EEditFlag.Appended
                         intEntryCount += 1
                     Case Else
                         'Skip
@@ -369,8 +369,8 @@ Namespace Utility
 
             For intLoop1 = 0 To objFromData.Count - 1
                 For intLoop2 = intEditRow To objToData.Count - 1
-                    If objToData(intLoop2).EditFlag = v40Device.Device.Common.CEnumDefine.EEditFlag.Delete Then
-                        objFromData(intLoop1).EditFlag = v20Device.Device.Common.CEnumDefine.EEditFlag.Save
+                    If objToData(intLoop2).EditFlag = v40Device.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
+                        objFromData(intLoop1).EditFlag = v20Device.Device.Common.CEnumDefine.EEditFlag.Appended
                         ' The incoming entry takes the slot's number, so slot numbering never
                         ' changes.
                         objFromData(intLoop1).AbbrNo = objToData(intLoop2).AbbrNo
@@ -382,7 +382,7 @@ Namespace Utility
                         ' check in Validator always runs here. Now.ToString makes the S/MIME
                         ' expiry check compare against the local clock.
                         If CAbbr.Validator(objToData(intLoop2), strErrorResource, Boolean.TrueString, Now.ToString, IsPrefixSUffix) = False Then
-                            objToData(intLoop2).EditFlag = v40Device.Device.Common.CEnumDefine.EEditFlag.Error
+                            objToData(intLoop2).EditFlag = v40Device.Device.Common.CEnumDefine.EEditFlag.OnError
                         End If
                         ' The next source entry searches only after this slot, which keeps the
                         ' source order in the target.
@@ -621,7 +621,7 @@ Namespace Utility
             objEditSendGroupType = GetSendGroupType(objEditAbbr.SendConfiguration.AddressInfo.SendMode)
 
             ' 新規登録・MoveSendModeの場合は処理を行わない
-            If objEditAbbr.EditFlag = v40Device.Device.Common.CEnumDefine.EEditFlag.Delete Then
+            If objEditAbbr.EditFlag = v40Device.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                 Return DialogResult.OK
             End If
 
@@ -662,10 +662,10 @@ Namespace Utility
                             If intAbbrNoIndex <> -1 Then
                                 .AbbrNoList.RemoveAt(intAbbrNoIndex)
 
-                                ' A group flagged Save that loses this member goes back to None.
-                                If .EditFlag = v40Device.Device.Common.CEnumDefine.EEditFlag.Save Then
+                                ' A group flagged Appended that loses this member goes back to Registered.
+                                If .EditFlag = v40Device.Device.Common.CEnumDefine.EEditFlag.Appended Then
                                     ' 新規追加の場合はEditFlagを戻す
-                                    .EditFlag = v40Device.Device.Common.CEnumDefine.EEditFlag.None
+                                    .EditFlag = v40Device.Device.Common.CEnumDefine.EEditFlag.Registered
                                 End If
                                 intAbbrNoCount -= 1
                             End If
@@ -813,8 +813,8 @@ Namespace Utility
 
             For intLoop1 = 0 To objFromData.Count - 1
                 For intLoop2 = intEditRow To objToData.Count - 1
-                    If objToData(intLoop2).EditFlag = v40Device.Device.Common.CEnumDefine.EEditFlag.Delete Then
-                        objFromData(intLoop1).EditFlag = v40Device.Device.Common.CEnumDefine.EEditFlag.Save
+                    If objToData(intLoop2).EditFlag = v40Device.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
+                        objFromData(intLoop1).EditFlag = v40Device.Device.Common.CEnumDefine.EEditFlag.Appended
                         objFromData(intLoop1).AbbrNo = objToData(intLoop2).AbbrNo
 
                         objToData(intLoop2) = objFromData(intLoop1)
@@ -870,7 +870,7 @@ Namespace Utility
                         ' check. Now.ToString makes the certificate expiry compare against the
                         ' local clock.
                         If CAbbr.Validator(objToData(intLoop2), strErrorResource, Boolean.TrueString, Now.ToString, IsPrefixSUffix) = False Then
-                            objToData(intLoop2).EditFlag = v40Device.Device.Common.CEnumDefine.EEditFlag.Error
+                            objToData(intLoop2).EditFlag = v40Device.Device.Common.CEnumDefine.EEditFlag.OnError
                         End If
                         intEditRow = intLoop2 + 1
                         intAddCount += 1
@@ -896,10 +896,10 @@ Namespace Utility
 
             For Each objAbbr In objAbbrCollection
                 Select Case objAbbr.EditFlag
-                    Case v40Device.Device.Common.CEnumDefine.EEditFlag.None, _
-                         v40Device.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                         v40Device.Device.Common.CEnumDefine.EEditFlag.Move, _
-                         v40Device.Device.Common.CEnumDefine.EEditFlag.Save
+                    Case v40Device.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         v40Device.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                         v40Device.Device.Common.CEnumDefine.EEditFlag.OnError, _
+                         v40Device.Device.Common.CEnumDefine.EEditFlag.Appended
                         intEntryCount += 1
                     Case Else
                         'Skip

@@ -32,22 +32,22 @@ Namespace Utility
                         .SetDefault(False)
 
                         ' If the original held an entry, the now-default item is marked
-                        ' Update_Entry; otherwise it goes back to NotEdit_Empty.
+                        ' Modified; otherwise it goes back to NotRegistered.
                         If objAbbrOriginalCollection(i).IsEntry Then
-                            .EditFlag = CEnumDefine.EEditFlag.Update_Entry
+                            .EditFlag = CEnumDefine.EEditFlag.Modified
                         Else
-                            .EditFlag = CEnumDefine.EEditFlag.NotEdit_Empty
+                            .EditFlag = CEnumDefine.EEditFlag.NotRegistered
                         End If
                     ' Items that are neither in error nor entries are left unchanged.
                     ElseIf .IsEntry Then
                         .SetDefault(False)
-                        ' An item added in this session (Add_Entry) falls back to NotEdit_Empty;
-                        ' any other existing entry becomes Update_Entry.
+                        ' An item added in this session (Appended) falls back to NotRegistered;
+                        ' any other existing entry becomes Modified.
                         Select Case .EditFlag
-                            Case CEnumDefine.EEditFlag.Add_Entry
-                                .EditFlag = CEnumDefine.EEditFlag.NotEdit_Empty
+                            Case CEnumDefine.EEditFlag.Appended
+                                .EditFlag = CEnumDefine.EEditFlag.NotRegistered
                             Case Else
-                                .EditFlag = CEnumDefine.EEditFlag.Update_Entry
+                                .EditFlag = CEnumDefine.EEditFlag.Modified
                         End Select
                     End If
                 End With
@@ -66,17 +66,17 @@ Namespace Utility
                         .SetDefault(False)
 
                         If objGroupAbbrOriginalCollection(i).IsEntry Then
-                            .EditFlag = CEnumDefine.EEditFlag.Update_Entry
+                            .EditFlag = CEnumDefine.EEditFlag.Modified
                         Else
-                            .EditFlag = CEnumDefine.EEditFlag.NotEdit_Empty
+                            .EditFlag = CEnumDefine.EEditFlag.NotRegistered
                         End If
                     ElseIf .IsEntry Then
                         .SetDefault(False)
                         Select Case .EditFlag
-                            Case CEnumDefine.EEditFlag.Add_Entry
-                                .EditFlag = CEnumDefine.EEditFlag.NotEdit_Empty
+                            Case CEnumDefine.EEditFlag.Appended
+                                .EditFlag = CEnumDefine.EEditFlag.NotRegistered
                             Case Else
-                                .EditFlag = CEnumDefine.EEditFlag.Update_Entry
+                                .EditFlag = CEnumDefine.EEditFlag.Modified
                         End Select
                     End If
                 End With
@@ -94,17 +94,17 @@ Namespace Utility
                     If .IsError Then
                         .SetDefault(False)
                         If objProgramKeyOriginalCollection(i).IsEntry Then
-                            .EditFlag = CEnumDefine.EEditFlag.Update_Entry
+                            .EditFlag = CEnumDefine.EEditFlag.Modified
                         Else
-                            .EditFlag = CEnumDefine.EEditFlag.NotEdit_Empty
+                            .EditFlag = CEnumDefine.EEditFlag.NotRegistered
                         End If
                     ElseIf .IsEntry Then
                         .SetDefault(False)
                         Select Case .EditFlag
-                            Case CEnumDefine.EEditFlag.Add_Entry
-                                .EditFlag = CEnumDefine.EEditFlag.NotEdit_Empty
+                            Case CEnumDefine.EEditFlag.Appended
+                                .EditFlag = CEnumDefine.EEditFlag.NotRegistered
                             Case Else
-                                .EditFlag = CEnumDefine.EEditFlag.Update_Entry
+                                .EditFlag = CEnumDefine.EEditFlag.Modified
                         End Select
                     End If
                 End With

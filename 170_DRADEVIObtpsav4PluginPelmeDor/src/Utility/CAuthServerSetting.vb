@@ -178,7 +178,7 @@ Namespace Utility
             If IsDuplicate(objAuthenticationServerInfo, intListIndex, objAuthenticationServerInfoList) = True Then
                 ' The duplicate is marked as an error on the entry itself and points the error
                 ' item at ServerName, so the name field is the one reported.
-                objAuthenticationServerInfo.EditFlag = EEditFlag.ERROR
+                objAuthenticationServerInfo.EditFlag = EEditFlag.OnErrorDuplicate
                 strErrorResource = "ValidateError_ServerNameDuplicated"
                 Validater.ErrorItem_AUTH_SETTING_AUTHENTICATION_SERVER_INFO = _
                         Constant.Fixed.AUTH_SETTING_AUTHENTICATION_SERVER_INFO.ServerName
@@ -217,7 +217,7 @@ Namespace Utility
                             ' Because each entry of a duplicate pair sees the other, both are
                             ' flagged.
                             .Item(intCount).EditFlag = _
-                               EEditFlag.WarningSaved
+                               EEditFlag.OnError
                         End If
                     End If
                 Next intCount

@@ -108,7 +108,7 @@ Public Class CAuthSetting
                                  objSecurityErrorItemList) Then
             ' A security-mode failure marks the setting ErrorToLoad and leaves strErrorResource
             ' empty. The error ids come back in strSecurityErrorResourceList instead.
-            objAuthSetting.EditFlag = CEnumDefine.EEditFlag.ErrorToLoad
+            objAuthSetting.EditFlag = CEnumDefine.EEditFlag.OnError
             Return False
         End If
 

@@ -67,7 +67,7 @@ Public Class CSubjectContent
         For i As Integer = 0 To objPageNameList.Count - 1
             If objPageNameList(i).IsEntry Then
                 If Not Validator(objPageNameList.Item(i), strErrorResource) Then
-                    objPageNameList.Item(i).EditFlag = EEditFlag.Create
+                    objPageNameList.Item(i).EditFlag = EEditFlag.OnError
                 End If
             End If
         Next

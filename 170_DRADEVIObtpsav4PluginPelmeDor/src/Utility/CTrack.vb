@@ -62,7 +62,7 @@ Namespace Utility
             If Not Define.Validater.Execute(objAuthSetting, objTrackInfo.TrackSetting) Then
 
                 'エラー  
-                gEditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Invalid
+                gEditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnError
                 objTrackInfo.EditFlag = gEditFlag
 
                 strErrorResource = CValidateError.ToResource(Define.Validater.ErrorStatus, Define.Validater.ErrorFormatPatternValue)
@@ -77,7 +77,7 @@ Namespace Utility
                 ' same way as a format error.
                 Define.Validater.ErrorItem_TRACK_SETTING = Define.Constant.Fixed.TRACK_SETTING.TrackPassword
 
-                gEditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Invalid
+                gEditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnError
                 objTrackInfo.EditFlag = gEditFlag
 
                 strErrorResource = "Error_PasswordAgreement_Variable"
@@ -88,7 +88,7 @@ Namespace Utility
             'チェック完了,重複チェック
             If IsDuplicate(objTrackInfo, intListIndex, objTrackCollection, objAuthSetting.TrackMode.TrackType) Then
 
-                gEditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Duplicate
+                gEditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 objTrackInfo.EditFlag = gEditFlag
 
                 ' The field reported matches the field IsDuplicate compared: the password in
@@ -130,7 +130,7 @@ Namespace Utility
                 ' Only entries flagged Add are defaulted and validated. The Boolean result is not
                 ' kept; the outcome is left in each entry's EditFlag.
                 Select Case objTrackInfo.EditFlag
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
 
                         'CSVインポート時、制限OFFの項目はデフォルト値をセットする
                         If objTrackInfo IsNot Nothing Then InitLimitValue(objTrackInfo.TrackSetting, IsMonochrome)
@@ -173,10 +173,9 @@ Namespace Utility
                 'CSVインポート時、制限OFFの項目はデフォルト値をセットする
                 If objTrackCollection(intListIndex) IsNot Nothing Then InitLimitValue(objTrackCollection(intListIndex).TrackSetting, IsMonochrome)
 
-                ' Entries already flagged Error are neither validated nor reflagged, so they keep
-                ' Error. A failed validation leaves the Invalid or Duplicate flag that Validator
-                ' set.
-                If objTrackCollection(intListIndex).EditFlag <> DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Error Then
+                ' Deleted entries are neither validated nor reflagged, as in CUser. A failed
+                ' validation leaves the OnError or OnErrorDuplicate flag that Validator set.
+                If objTrackCollection(intListIndex).EditFlag <> DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted Then
 
                     If Validator(objAuthSetting, objSecurity, objTrackCollection(intListIndex), intListIndex, objTrackCollection, strErrorResource) Then
 
@@ -184,18 +183,18 @@ Namespace Utility
                         If intListIndex > objOriginalTrackCollection.Count - 1 Then
                             '追加項目だった場合はADD
                             objTrackCollection(intListIndex).EditFlag = _
-                                    DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
+                                    DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
 
                         ElseIf objTrackCollection(intListIndex).Equals(objOriginalTrackCollection(intListIndex)) Then
 
                             '元々同じ項目だった場合はNo Edit
                             objTrackCollection(intListIndex).EditFlag = _
-                                    DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoEdit
+                                    DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
 
                         Else
 
                             objTrackCollection(intListIndex).EditFlag = _
-                                    DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Edit
+                                    DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         End If
 
@@ -386,7 +385,7 @@ Namespace Utility
                 '回収データの作成
                 cTrackData = New DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CTrackInfo
 
-                cTrackData.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
+                cTrackData.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
                 DataConvertV62.UnityToUnity.V20toV62.UserAuth.CTrack.ConvertTrackSetting(objFromData(intTargetCnt).TrackSetting, cTrackData.TrackSetting)
 
                 ' Only the black-and-white print, colour print and colour send permissions are
@@ -418,7 +417,7 @@ Namespace Utility
             For intTargetCnt = 0 To objFromData.Count - 1
                 ' This overload changes the source entries themselves. Every one is flagged Add,
                 ' and then either its permissions are opened or its counters are zeroed.
-                objFromData.Item(intTargetCnt).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
+                objFromData.Item(intTargetCnt).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
 
                 ' With enable init, every function limit becomes "All" and the custom copy and
                 ' scan patterns are switched off, while counters keep their values. Without it,

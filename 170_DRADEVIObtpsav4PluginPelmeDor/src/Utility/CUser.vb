@@ -74,9 +74,9 @@ Namespace Utility
             strErrorResource = ""
             ' チェックがOKであること
             If Not Validater.Execute(objUserInfo.AuthUserSetting) Then
-                ' Only the first failed check is reported. Marking the user Readonly is how
+                ' Only the first failed check is reported. Marking the user OnError is how
                 ' callers that ignore the return value still see that it failed.
-                objUserInfo.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Readonly
+                objUserInfo.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnError
                 strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
                 Return False
             End If
@@ -91,7 +91,7 @@ Namespace Utility
                     ' fixed because the rule comes from the security settings, not from the user
                     ' entry.
                     Validater.ErrorItem_AUTH_USER_SETTING = AUTH_USER_SETTING.Password
-                    objUserInfo.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Readonly
+                    objUserInfo.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnError
                     strErrorResource = "Error_PasswordAgreement_Variable"
                     Return False
                 End If
@@ -115,7 +115,7 @@ Namespace Utility
                         Next
                         ' 同一のトラック名称がない場合は、エラー
                         If blnCheck = False Then
-                            objUserInfo.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Readonly
+                            objUserInfo.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnError
                             strErrorResource = "ValidateError_TrackNameNoEntry"
                             Return False
                         End If
@@ -157,7 +157,7 @@ Namespace Utility
                 ' more means another local user already has this name.
                 i = Array.BinarySearch(strCheckUserName, objUserInfo.AuthUserSetting.UserName)
                 If i > -1 Then
-                    objUserInfo.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Readonly
+                    objUserInfo.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     strErrorResource = "ValidateError_UserNameDuplicated"
                     'ユーザー名は重複のエラー
                     'エラーを通知する
@@ -359,12 +359,12 @@ Namespace Utility
             Dim strErrorResource As String = ""
             Dim intListIndex As Integer = 0
 
-            ' Only users flagged Add are limit-reset and validated. intListIndex still counts
+            ' Only users flagged Appended are limit-reset and validated. intListIndex still counts
             ' every entry, so it stays equal to the user's position in the collection and
             ' Validator skips the right user.
             For Each objUserInfo As DataObjectV62.Device.UserAuth.CUserInfo In objUserCollection
                 Select Case objUserInfo.EditFlag
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
                         If Not objUserInfo Is Nothing Then
                             With objUserInfo
                                 InitLimitValue(.AuthUserSetting, IsMonochrome)
@@ -464,18 +464,18 @@ Namespace Utility
                             InitLimitValue(.AuthUserSetting, IsMonochrome)
                         End With
                     End If
-                    ' Users flagged Delete are neither validated nor re-flagged. A user that fails
-                    ' keeps the Readonly flag that Validator set.
-                    If objUserCollection(intListIndex).EditFlag <> DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                    ' Users flagged Deleted are neither validated nor re-flagged. A user that fails
+                    ' keeps the error flag that Validator set.
+                    If objUserCollection(intListIndex).EditFlag <> DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         If Validator(.Item(intListIndex), objSecurity, objAuthSetting, intListIndex, objUserCollection, objTrackCollection, blnDoTrackSetting, strErrorResource, objDeviceInfo) Then
                             ' The new flag depends on position: entries beyond the original
                             ' collection's length are treated as new. For example, with 5 original
-                            ' users and 7 now, indexes 5 and 6 become Add. This assumes existing
+                            ' users and 7 now, indexes 5 and 6 become Appended. This assumes existing
                             ' users keep the same index in both collections.
                             If (intListIndex > objOriginalUserCollection.Count - 1) Then
-                                objUserCollection(intListIndex).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
+                                objUserCollection(intListIndex).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
                             ElseIf objUserCollection(intListIndex).Equals(objOriginalUserCollection(intListIndex)) Then
-                                objUserCollection(intListIndex).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.ApparentlySame
+                                objUserCollection(intListIndex).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
                             Else
                                 objUserCollection(intListIndex).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
                             End If
@@ -683,8 +683,8 @@ Namespace Utility
             Dim i As Integer = 0
 
             For i = 0 To objFromData.Count - 1
-                ' Every imported user starts flagged Add, whatever flag it carried before.
-                objFromData(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add '編集区分の初期化
+                ' Every imported user starts flagged Appended, whatever flag it carried before.
+                objFromData(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended '編集区分の初期化
                 InitReferGroupList(objFromData(i))
 
                 ' The two branches never both run. Either every print and function permission is

@@ -57,15 +57,15 @@ Namespace Utility
             intEmptyCount = 0
             intErrorCount = 0
             For Each objGroupAbbr As DataObjectV62.Device.Address.CGroupAbbr In objGroupAbbrCollection
-                ' Only FalsePositive, None and TruePositive count as entries. Every other flag,
+                ' Only Appended, Registered and Modified count as entries. Every other flag,
                 ' including the delete and error flags, counts as empty. The error count stays 0.
                 ' For example, 100 slots with 30 entries give 70 empty.
                 Select Case objGroupAbbr.EditFlag
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.FalsePositive
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
                         intEntryCount += 1
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.None
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
                         intEntryCount += 1
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.TruePositive
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
                         intEntryCount += 1
                 End Select
             Next
@@ -129,23 +129,23 @@ Namespace Utility
                     End If
                     If bRemove Then
                         With objGroupAbbr
-                            ' A group that still has numbers is kept and marked TruePositive so it
+                            ' A group that still has numbers is kept and marked Modified so it
                             ' is saved again. Only a group left empty is reset and removed.
                             If .AbbrNoList.Count > 0 Then
-                                .EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.TruePositive
+                                .EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
                             Else
                                 ' The flag is read before SetDefault(False) so the choice below
                                 ' depends on the state the group had before it was emptied. A
-                                ' group flagged FalsePositive becomes Delete and keeps its TSI
-                                ' links; every other flag becomes DeleteOnDevice and has its
+                                ' group flagged Appended becomes NotRegistered and keeps its TSI
+                                ' links; every other flag becomes Deleted and has its
                                 ' direct TSI group links cleared.
                                 Dim editFlag As DataObjectV62.Device.Common.CEnumDefine.EEditFlag = .EditFlag
                                 .SetDefault(False)
                                 Select Case editFlag
-                                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.FalsePositive
-                                        .EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete
+                                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
+                                        .EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                                     Case Else
-                                        .EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.DeleteOnDevice
+                                        .EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
                                         'Tsi
                                         If IsLinkToTsi(TsiList, objGroupAbbr, False) Then
                                             'Delete TSI link
@@ -265,9 +265,9 @@ Namespace Utility
                                                    ByVal objEditGroupAbbr As DataObjectV62.Device.Address.CGroupAbbr, _
                                                    ByVal objProgramKeyCollection As DataObjectV62.Device.Address.CProgramKeyCollection, _
                                                    ByVal objParameterInfo As GUI.CParameterInfo) As DialogResult
-            ' A group already marked Delete needs no prompt, because its programs are removed on
+            ' A group already marked Deleted needs no prompt, because its programs are removed on
             ' deletion.
-            If DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete = objEditGroupAbbr.EditFlag Then
+            If DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted = objEditGroupAbbr.EditFlag Then
                 Return DialogResult.OK
             End If
             ' If the send group is unchanged, no program is affected.
@@ -306,18 +306,18 @@ Namespace Utility
         Public Shared Sub DeleteGroupAbbr(ByVal objGroupAbbr As DataObjectV62.Device.Address.CGroupAbbr, _
                                              ByVal objProgramKeyCollection As DataObjectV62.Device.Address.CProgramKeyCollection)
             With objGroupAbbr
-                ' TruePositive and None become DeleteOnDevice. FalsePositive, EntryError and
-                ' DeleteOnDeviceError become Delete. Any other flag is left as it is before the
+                ' Modified and Registered become Deleted. Appended, OnError and
+                ' OnErrorDuplicate become NotRegistered. Any other flag is left as it is before the
                 ' reset.
                 Select Case .EditFlag
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.TruePositive, _
-                         DataObjectV62.Device.Common.CEnumDefine.EEditFlag.None
-                        .EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.DeleteOnDevice
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.FalsePositive
-                        .EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.EntryError, _
-                         DataObjectV62.Device.Common.CEnumDefine.EEditFlag.DeleteOnDeviceError
-                        .EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                         DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
+                        .EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
+                        .EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnError, _
+                         DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                        .EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
                 .SetDefault(False)
                 ' Program keys are removed whatever the flag was.
