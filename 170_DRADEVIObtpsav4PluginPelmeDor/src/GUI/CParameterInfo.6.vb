@@ -272,7 +272,7 @@ Namespace GUI
                 UpdateAdminTree(enmAdminFunctionEditFlag, objDevice)
 
             Else
-                enmAdminFunctionEditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Nothing
+                enmAdminFunctionEditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
 
             End If
 
@@ -310,7 +310,7 @@ Namespace GUI
             If myDeviceManagementInfo.LoadConfigList.ItemByFunction(DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine.EFunction.UserMountControl).DoLoad Then
                 UpdateAdminTree(enmAdminFunctionEditFlag, objDevice)
             Else
-                enmAdminFunctionEditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Nothing
+                enmAdminFunctionEditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
             End If
 
             myFDeviceView.SetMenuEnabled()
@@ -348,7 +348,7 @@ Namespace GUI
 
                 ' NotSelected nodes, and entries with no tree node, add nothing to their
                 ' ancestors.
-                If enmNodeEditFlag(iloop) = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotSelected _
+                If enmNodeEditFlag(iloop) = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered _
                     OrElse FunctionNodeArray(iloop) Is Nothing Then
 
                     Continue For
@@ -366,7 +366,7 @@ Namespace GUI
                         ' already OnError, or that is NotSelected, is never changed by its
                         ' children.
                         Select Case enmNodeEditFlag(intParent)
-                            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Edited
+                            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 Select Case enmNodeEditFlag(iloop)
                                     Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnError
@@ -374,13 +374,13 @@ Namespace GUI
 
                                 End Select
 
-                            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Nothing
+                            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 Select Case enmNodeEditFlag(iloop)
                                     Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnError
                                         enmNodeEditFlag(intParent) = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnError
-                                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Edited
-                                        enmNodeEditFlag(intParent) = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Edited
+                                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
+                                        enmNodeEditFlag(intParent) = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 End Select
 
@@ -398,10 +398,10 @@ Namespace GUI
 
                 Select Case enmNodeEditFlag(iloop)
                     ' NotSelected nodes keep their current text.
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotSelected
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Nothing
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
                         SetNodeText(CParameterInfo.NodeType.Normal, iloop)
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Edited
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
                         SetNodeText(CParameterInfo.NodeType.Edited, iloop)
                     Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnError
                         SetNodeText(CParameterInfo.NodeType.OnError, iloop)

@@ -682,10 +682,10 @@ Namespace GUI
 
         'Check if Admin setting node needs update. If NeedUpdate is true, Admin setting changed. (scan, prefix/suffix, etc.) (2009/04/06)
         Private Function IsAdminSettingError(ByVal enmEditFlag As Device.Common.CEnumDefine.EEditFlag) As Boolean
-            ' SaveDeleted and SaveError count as errors. IsAdminSettingEdited accepts a disjoint
+            ' OnError and OnErrorDuplicate count as errors. IsAdminSettingEdited accepts a disjoint
             ' set of flags, so no flag is reported by both helpers.
             Select Case enmEditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.SaveDeleted, Device.Common.CEnumDefine.EEditFlag.SaveError
+                Case Device.Common.CEnumDefine.EEditFlag.OnError, Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return True
                 Case Else
                     Return False
@@ -694,7 +694,7 @@ Namespace GUI
 
         Private Function IsAdminSettingEdited(ByVal enmEditFlag As Device.Common.CEnumDefine.EEditFlag) As Boolean
             Select Case enmEditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.SaveAdd, Device.Common.CEnumDefine.EEditFlag.SaveEdit, Device.Common.CEnumDefine.EEditFlag.Normal
+                Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return True
                 Case Else
                     Return False

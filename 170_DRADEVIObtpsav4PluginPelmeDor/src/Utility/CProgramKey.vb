@@ -156,7 +156,7 @@ Public Class CProgramKey
                 ' imported data. A key that passes keeps its current EditFlag, so this loop never
                 ' clears an earlier Invalid.
                 If .IsEntry AndAlso Not (Validator(objProgramKey, strErrorResource, sUseBoxID, False, devDate, IsPrefixSuffix)) Then
-                    .EditFlag = EEditFlag.Invalid
+                    .EditFlag = EEditFlag.OnError
                 End If
             End With
         Next
@@ -178,7 +178,7 @@ Public Class CProgramKey
             ' Only Added, Registered and Updated count as entries. Empty, Removed, Invalid and
             ' Unknown all end up in the empty count.
             Select Case objProgramKey.EditFlag
-                Case EEditFlag.Added, EEditFlag.Registered, EEditFlag.Updated
+                Case EEditFlag.Appended, EEditFlag.Registered, EEditFlag.Modified
                     intEntryCount += 1
             End Select
         Next
@@ -259,13 +259,13 @@ Public Class CProgramKey
                         ' the key had before the reset.
                         Dim browsebefEditFlag As EEditFlag = .EditFlag
                         .SetDefault(False)
-                        ' Registered keys become Removed; every other state, including Added and
-                        ' Updated, becomes Empty.
+                        ' Registered keys become Deleted; every other state, including Appended and
+                        ' Modified, becomes NotRegistered.
                         Select Case browsebefEditFlag
                             Case EEditFlag.Registered
-                                .EditFlag = EEditFlag.Removed
+                                .EditFlag = EEditFlag.Deleted
                             Case Else
-                                .EditFlag = EEditFlag.Empty
+                                .EditFlag = EEditFlag.NotRegistered
                         End Select
                     End If
                 End With
@@ -332,9 +332,9 @@ Public Class CProgramKey
                         .SetDefault(False)
                         Select Case browsebefEditFlag
                             Case EEditFlag.Registered
-                                .EditFlag = EEditFlag.Removed
+                                .EditFlag = EEditFlag.Deleted
                             Case Else
-                                .EditFlag = EEditFlag.Empty
+                                .EditFlag = EEditFlag.NotRegistered
                         End Select
                     End If
                 End With
@@ -1696,19 +1696,19 @@ Public Class CProgramKey
 
 #Region " DeleteProgramKey"
     ''' <summary>
-    ''' Added and Updated become Empty; Registered, Invalid and Unknown become Removed. Empty and
-    ''' Removed keys keep their flag. The key is then reset with SettingDefault.
+    ''' Appended and Modified become NotRegistered; Registered, OnError and OnErrorDuplicate become
+    ''' Deleted. NotRegistered and Deleted keys keep their flag. The key is then reset with SettingDefault.
     ''' </summary>
     Public Shared Sub DeleteProgramKey(ByVal objProgramKey As DataObjectV62.Device.Address.CProgramKey)
         With objProgramKey
             '編集フラッグの設定
             Select Case .EditFlag
-                Case EEditFlag.Added, EEditFlag.Updated
-                    .EditFlag = EEditFlag.Empty
+                Case EEditFlag.Appended, EEditFlag.Modified
+                    .EditFlag = EEditFlag.NotRegistered
                 Case EEditFlag.Registered
-                    .EditFlag = EEditFlag.Removed
-                Case EEditFlag.Invalid, EEditFlag.Unknown
-                    .EditFlag = EEditFlag.Removed
+                    .EditFlag = EEditFlag.Deleted
+                Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
+                    .EditFlag = EEditFlag.Deleted
             End Select
             ' The name is cleared before SettingDefault because SettingDefault saves the current
             ' name and writes it back after its reset. Clearing it afterwards would not be needed,

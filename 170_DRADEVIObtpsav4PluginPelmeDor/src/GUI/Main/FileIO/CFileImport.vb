@@ -364,58 +364,58 @@ Namespace GUI.Main.FileIO
 
 #Region "private member"
         ''' <summary>
-        ''' Makes the imported address data count as a fresh restore. Entries marked Post in
-        ''' DeviceData become NoEdited. Every entry in DeviceDataB02 is replaced by an empty object
-        ''' marked Add, and B01 is then set from the rebuilt B02.
+        ''' Makes the imported address data count as a fresh restore. Entries marked Registered in
+        ''' DeviceData become Appended. Every entry in DeviceDataB02 is replaced by an empty object
+        ''' marked NotRegistered, and B01 is then set from the rebuilt B02.
         ''' </summary>
         Private Sub setAddressDataEditFlag(ByVal _Device As DataObjectV62.CDevice)
 
             'アドレス帳．宛先，宛先グループ関連クリア
             For i As Integer = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1
-                If _Device.DeviceData.Address.AbbrCollection.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Post Then
-                    _Device.DeviceData.Address.AbbrCollection(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoEdited
+                If _Device.DeviceData.Address.AbbrCollection.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.Address.AbbrCollection(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
                 End If
             Next
 
             For i As Integer = 0 To _Device.DeviceData.Address.GroupAbbrCollection.Count - 1
-                If _Device.DeviceData.Address.GroupAbbrCollection.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Post Then
-                    _Device.DeviceData.Address.GroupAbbrCollection(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoEdited
+                If _Device.DeviceData.Address.GroupAbbrCollection.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.Address.GroupAbbrCollection(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
                 End If
             Next
 
             For i As Integer = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1
-                If _Device.DeviceData.Address.ProgramKeyCollection.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Post Then
-                    _Device.DeviceData.Address.ProgramKeyCollection(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoEdited
+                If _Device.DeviceData.Address.ProgramKeyCollection.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.Address.ProgramKeyCollection(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
                 End If
             Next
 
             For i As Integer = 0 To _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Count - 1
-                If _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Post Then
-                    _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoEdited
+                If _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
                 End If
             Next
 
             For i As Integer = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Post Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoEdited
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
                 End If
             Next
 
             For i As Integer = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Post Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoEdited
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
                 End If
             Next
 
             For i As Integer = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Post Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoEdited
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
                 End If
             Next
 
             For i As Integer = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Post Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoEdited
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
                 End If
             Next
 
@@ -424,35 +424,35 @@ Namespace GUI.Main.FileIO
                 ' Only the count of entries in B02 is kept; the content read from the file is
                 ' dropped here, and DeviceData still holds it.
                 _Device.DeviceDataB02.Address.AbbrCollection.Item(i) = New DataObjectV62.Device.Address.CAbbr
-                _Device.DeviceDataB02.Address.AbbrCollection.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
+                _Device.DeviceDataB02.Address.AbbrCollection.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
             For i As Integer = 0 To _Device.DeviceDataB02.Address.GroupAbbrCollection.Count - 1
                 _Device.DeviceDataB02.Address.GroupAbbrCollection.Item(i) = New DataObjectV62.Device.Address.CGroupAbbr
-                _Device.DeviceDataB02.Address.GroupAbbrCollection.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
+                _Device.DeviceDataB02.Address.GroupAbbrCollection.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
             For i As Integer = 0 To _Device.DeviceDataB02.Address.ProgramKeyCollection.Count - 1
                 _Device.DeviceDataB02.Address.ProgramKeyCollection.Item(i) = New DataObjectV62.Device.Address.CProgramKey
-                _Device.DeviceDataB02.Address.ProgramKeyCollection.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
+                _Device.DeviceDataB02.Address.ProgramKeyCollection.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
             For i As Integer = 0 To _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList.Count - 1
                 _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList.Item(i) = New DataObjectV62.Device.Address.Parameter.CProgramPageName
-                _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
+                _Device.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
             For i As Integer = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Item(i) = New DataObjectV62.Device.AdminSetting.Permanent.Parameter.CSubjectSetting
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
             For i As Integer = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Item(i) = New DataObjectV62.Device.AdminSetting.Permanent.Parameter.CContentSetting
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
             For i As Integer = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Item(i) = New DataObjectV62.Device.AdminSetting.Permanent.Parameter.CPrefixSetting
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
             For i As Integer = 0 To _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Count - 1
                 _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Item(i) = New DataObjectV62.Device.AdminSetting.Permanent.Parameter.CSuffixSetting
-                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
+                _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Next
 
             ' This must follow the loops above. B01 was set from the unchanged B02 before this

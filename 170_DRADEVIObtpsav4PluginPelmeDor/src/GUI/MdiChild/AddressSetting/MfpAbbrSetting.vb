@@ -479,10 +479,10 @@ Public Class MfpAbbrSetting
                     objAbbr.EditFlag = editFlag
                 Else
                     Select Case editFlag
-                        Case CEnumDefine.EEditFlag.Non
-                            objAbbr.EditFlag = CEnumDefine.EEditFlag.Renewal
-                        Case CEnumDefine.EEditFlag.NewAddAndDeleted
-                            objAbbr.EditFlag = CEnumDefine.EEditFlag.NewAdd
+                        Case CEnumDefine.EEditFlag.Registered
+                            objAbbr.EditFlag = CEnumDefine.EEditFlag.Modified
+                        Case CEnumDefine.EEditFlag.NotRegistered
+                            objAbbr.EditFlag = CEnumDefine.EEditFlag.Appended
                     End Select
                 End If
 
@@ -524,10 +524,10 @@ Public Class MfpAbbrSetting
                     objAbbr.EditFlag = editFlag
                 Else
                     Select Case editFlag
-                        Case CEnumDefine.EEditFlag.Non
-                            objAbbr.EditFlag = CEnumDefine.EEditFlag.Renewal
-                        Case CEnumDefine.EEditFlag.NewAddAndDeleted
-                            objAbbr.EditFlag = CEnumDefine.EEditFlag.NewAdd
+                        Case CEnumDefine.EEditFlag.Registered
+                            objAbbr.EditFlag = CEnumDefine.EEditFlag.Modified
+                        Case CEnumDefine.EEditFlag.NotRegistered
+                            objAbbr.EditFlag = CEnumDefine.EEditFlag.Appended
                     End Select
                 End If
 
@@ -603,10 +603,10 @@ Public Class MfpAbbrSetting
                             .EditAbbr.EditFlag = editFlag
                         Else
                             Select Case editFlag
-                                Case CEnumDefine.EEditFlag.Non
-                                    .EditAbbr.EditFlag = CEnumDefine.EEditFlag.Renewal
-                                Case CEnumDefine.EEditFlag.NewAddAndDeleted
-                                    .EditAbbr.EditFlag = CEnumDefine.EEditFlag.NewAdd
+                                Case CEnumDefine.EEditFlag.Registered
+                                    .EditAbbr.EditFlag = CEnumDefine.EEditFlag.Modified
+                                Case CEnumDefine.EEditFlag.NotRegistered
+                                    .EditAbbr.EditFlag = CEnumDefine.EEditFlag.Appended
                             End Select
                         End If
 
@@ -1032,17 +1032,16 @@ Public Class MfpAbbrSetting
                 For idx As Integer = 0 To lstDial.SelectedItems.Count - 1
                     Dim objAbbrTemp As CAbbr = Me.GetAbbr(CInt(lstDial.SelectedItems(idx).Tag))
                     With objAbbrTemp
-                        ' On delete, Renewal and Non become Deleted. NewAdd, ImportErr and
-                        ' HdImportAllDataError become NewAddAndDeleted. Any other flag is left as
-                        ' it is.
+                        ' On delete, Modified and Registered become Deleted. Appended, OnError and
+                        ' OnErrorDuplicate become NotRegistered. Any other flag is left as it is.
                         Select Case .EditFlag
-                            Case CEnumDefine.EEditFlag.Renewal, CEnumDefine.EEditFlag.Non
+                            Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
                                 .EditFlag = CEnumDefine.EEditFlag.Deleted
                                 '新規追加データを削除した時，削除フラグを追加
-                            Case CEnumDefine.EEditFlag.NewAdd
-                                .EditFlag = CEnumDefine.EEditFlag.NewAddAndDeleted
-                            Case CEnumDefine.EEditFlag.ImportErr, CEnumDefine.EEditFlag.HdImportAllDataError
-                                .EditFlag = CEnumDefine.EEditFlag.NewAddAndDeleted
+                            Case CEnumDefine.EEditFlag.Appended
+                                .EditFlag = CEnumDefine.EEditFlag.NotRegistered
+                            Case CEnumDefine.EEditFlag.OnError, CEnumDefine.EEditFlag.OnErrorDuplicate
+                                .EditFlag = CEnumDefine.EEditFlag.NotRegistered
                         End Select
                         .SetDefault(False)
 
@@ -1177,7 +1176,7 @@ Public Class MfpAbbrSetting
                 .Item(intFirstAbbrIndex) = lstClipBoardAbbr.Item(intIndex).Copy
                 data = .Item(intFirstAbbrIndex)
 
-                data.EditFlag = CEnumDefine.EEditFlag.NewAdd
+                data.EditFlag = CEnumDefine.EEditFlag.Appended
                 ' The S/MIME address number follows the slot number. SmimeData is set to "Exist"
                 ' only when certificate data came along.
                 data.AbbrNo = strCurrentAbbrNo
@@ -1230,9 +1229,9 @@ Public Class MfpAbbrSetting
                     dateText = myDate.ToString
                 End If
 
-                ' An entry that fails validation is still pasted, flagged ImportErr.
+                ' An entry that fails validation is still pasted, flagged OnError.
                 If Not Util.CAbbr.Validator(.Item(intFirstAbbrIndex), message, "", dateText, Me.m_ParameterInfo.IsSupportPrefixSuffix(m_DeviceInfo)) Then
-                    .Item(intFirstAbbrIndex).EditFlag = CEnumDefine.EEditFlag.ImportErr
+                    .Item(intFirstAbbrIndex).EditFlag = CEnumDefine.EEditFlag.OnError
                 End If
             End With
             Me.DispListViewItem(lstDial.Items(intListIndex))
@@ -1589,11 +1588,11 @@ Public Class MfpAbbrSetting
                     End If
 
                     '移動元の番号
-                    If Me.GetAbbr(intObjectIndex).EditFlag <> CEnumDefine.EEditFlag.NewAdd Then
+                    If Me.GetAbbr(intObjectIndex).EditFlag <> CEnumDefine.EEditFlag.Appended Then
                         Me.GetAbbr(intObjectIndex).EditFlag = CEnumDefine.EEditFlag.Deleted
                     Else
                         '新しく追加している場合
-                        If Me.GetAbbr(intObjectIndex).EditFlag = CEnumDefine.EEditFlag.NewAdd Then
+                        If Me.GetAbbr(intObjectIndex).EditFlag = CEnumDefine.EEditFlag.Appended Then
                             Me.GetAbbr(intObjectIndex).SetDefault(False)
                         End If
                     End If
@@ -1602,7 +1601,7 @@ Public Class MfpAbbrSetting
                     '移动后的编号
                     Me.GetAbbr(CInt(strNewAbbrNO) - 1) = .Copy
                     Me.GetAbbr(CInt(strNewAbbrNO) - 1).AbbrNo = strNewAbbrNO
-                    Me.GetAbbr(CInt(strNewAbbrNO) - 1).EditFlag = CEnumDefine.EEditFlag.NewAdd
+                    Me.GetAbbr(CInt(strNewAbbrNO) - 1).EditFlag = CEnumDefine.EEditFlag.Appended
                     Me.GetAbbr(CInt(strNewAbbrNO) - 1).OldAbbrNo = strOldAbbrNO
                     ' Links are followed from the old number to the new one.
                     chengeAbbrLink(.AbbrNo, strNewAbbrNO, .IsSendModeTypeBox)
@@ -1750,7 +1749,7 @@ Public Class MfpAbbrSetting
                         Next
 
                         If existFlg Then
-                            .EditFlag = CEnumDefine.EEditFlag.Renewal
+                            .EditFlag = CEnumDefine.EEditFlag.Modified
                             If Util.CProgramKey.IsFoundLinkGroupAbbrData(Me.m_DeviceInfo.DeviceData.Address.ProgramKeyCollection, .GroupAbbrNo) = True Then
                                 changeAbbrLink_ProgramByGroup(.GroupAbbrNo)
                             End If
@@ -1786,7 +1785,7 @@ Public Class MfpAbbrSetting
                             End If
                         End With
                         If existFlg Then
-                            .EditFlag = CEnumDefine.EEditFlag.Renewal
+                            .EditFlag = CEnumDefine.EEditFlag.Modified
                         End If
                     End If
                 End With
@@ -1817,7 +1816,7 @@ Public Class MfpAbbrSetting
                         End With
 
                         If existFlg Then
-                            .EditFlag = CEnumDefine.EEditFlag.Renewal
+                            .EditFlag = CEnumDefine.EEditFlag.Modified
                         End If
                     End If
                 End With
@@ -1894,13 +1893,13 @@ Public Class MfpAbbrSetting
 
             With Me.m_DeviceInfo.DeviceData.Address
                 For intLoop = intSelectRow To .AbbrCollection.Count - 1
-                    ' For import, a slot counts as free unless its flag is Renewal, NewAdd,
-                    ' Deleted or Non. ImportErr and NewAddAndDeleted slots are therefore counted.
+                    ' For import, a slot counts as free unless its flag is Modified, Appended,
+                    ' Deleted or Registered. OnError and NotRegistered slots are therefore counted.
                     Select Case .AbbrCollection(intLoop).EditFlag
-                        Case CEnumDefine.EEditFlag.Renewal, _
-                             CEnumDefine.EEditFlag.NewAdd, _
+                        Case CEnumDefine.EEditFlag.Modified, _
+                             CEnumDefine.EEditFlag.Appended, _
                              CEnumDefine.EEditFlag.Deleted, _
-                             CEnumDefine.EEditFlag.Non
+                             CEnumDefine.EEditFlag.Registered
                             Continue For
                     End Select
                     intEmptyCount += 1

@@ -406,12 +406,12 @@ Public Class MfpGroupSetting
                         Else
                             ' OLD/NEW判定
                             Select Case stEditFlag
-                                Case EEditFlag.Formerly
+                                Case EEditFlag.Registered
                                     ' OLDの場合
-                                    .EditGroupAbbr.EditFlag = EEditFlag.Edit
-                                Case EEditFlag.None
+                                    .EditGroupAbbr.EditFlag = EEditFlag.Modified
+                                Case EEditFlag.NotRegistered
                                     ' NEWの場合
-                                    .EditGroupAbbr.EditFlag = EEditFlag.Add
+                                    .EditGroupAbbr.EditFlag = EEditFlag.Appended
                             End Select
                         End If
 
@@ -503,12 +503,12 @@ Public Class MfpGroupSetting
                             Else
                                 ' OLD/NEW判定
                                 Select Case stEditFlag
-                                    Case EEditFlag.Formerly
+                                    Case EEditFlag.Registered
                                         ' OLDの場合
-                                        objGroupAbbr.EditFlag = EEditFlag.Edit
-                                    Case EEditFlag.None
+                                        objGroupAbbr.EditFlag = EEditFlag.Modified
+                                    Case EEditFlag.NotRegistered
                                         ' NEWの場合
-                                        objGroupAbbr.EditFlag = EEditFlag.Add
+                                        objGroupAbbr.EditFlag = EEditFlag.Appended
                                 End Select
                             End If
 
@@ -588,14 +588,14 @@ Public Class MfpGroupSetting
                     SetEnabledPasteButton(False)
                 Else
                     ' 選択が未設定の場合
-                    If Me.SelectedObject(0).EditFlag = EEditFlag.Delete Then
+                    If Me.SelectedObject(0).EditFlag = EEditFlag.Deleted Then
                         SetEnabledEditButton(False)
                     Else
                         SetEnabledEditButton(True)
                     End If
                     SetEnabledDeleteButton(False)
                     SetEnabledCopyButton(False)
-                    If Me.SelectedObject(0).EditFlag = EEditFlag.Delete Then
+                    If Me.SelectedObject(0).EditFlag = EEditFlag.Deleted Then
                         SetEnabledPasteButton(False)
                     Else
                         SetEnabledPasteButton(IsExistCopyData(enmDataEmptyUnder))
@@ -874,12 +874,12 @@ Public Class MfpGroupSetting
             ' Edit and Formerly entries become Delete, while Add, Replace and Duplicate entries go
             ' back to None. Any other flag is left as it is.
             Select Case objGroupAbbr.EditFlag
-                Case EEditFlag.Edit, EEditFlag.Formerly
-                    objGroupAbbr.EditFlag = EEditFlag.Delete
-                Case EEditFlag.Add
-                    objGroupAbbr.EditFlag = EEditFlag.None
-                Case EEditFlag.Replace, EEditFlag.Duplicate
-                    objGroupAbbr.EditFlag = EEditFlag.None
+                Case EEditFlag.Modified, EEditFlag.Registered
+                    objGroupAbbr.EditFlag = EEditFlag.Deleted
+                Case EEditFlag.Appended
+                    objGroupAbbr.EditFlag = EEditFlag.NotRegistered
+                Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
+                    objGroupAbbr.EditFlag = EEditFlag.NotRegistered
             End Select
 
             objGroupAbbr.SetDefault(False)
@@ -1024,8 +1024,8 @@ Public Class MfpGroupSetting
                 .Item(intRealIndex) = myGroupAbbrCopyCollection.Item(intCopyIndex).Copy
 
                 With .Item(intRealIndex)
-                    ' Pasted entries are always flagged Add, whatever flag the slot had before.
-                    .EditFlag = EEditFlag.Add
+                    ' Pasted entries are always flagged Appended, whatever flag the slot had before.
+                    .EditFlag = EEditFlag.Appended
 
                     ' The slot keeps its own GroupAbbrNo instead of the copied one. DispListView
                     ' derives each row's Tag as GroupAbbrNo minus one, so a copied number would

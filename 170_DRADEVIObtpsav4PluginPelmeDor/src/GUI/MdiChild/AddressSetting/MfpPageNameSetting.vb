@@ -98,10 +98,10 @@ Namespace GUI.MdiChild.AddressSetting
             ' EditFlag is checked before IsEntry, so a pending delete shows its own icon even on a
             ' registered page.
             Select Case objPageNameSetting.EditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.Data_Delete_Change
+                Case Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     ' 未登録
                     Return IMAGE_INDEX_NO_ENTRY
-                Case Device.Common.CEnumDefine.EEditFlag.Data_Delete
+                Case Device.Common.CEnumDefine.EEditFlag.Deleted
                     ' 削除予定
                     Return IMAGE_INDEX_DELETE
                 Case Else
@@ -340,15 +340,14 @@ Namespace GUI.MdiChild.AddressSetting
                     ' Flags not listed here are left as they are, but SetDefault still runs for
                     ' every selected page.
                     Select Case objProgramPageName.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.Data_Change, Device.Common.CEnumDefine.EEditFlag.Data_UnEdited
-                            objProgramPageName.EditFlag = Device.Common.CEnumDefine.EEditFlag.Data_Delete
-                        ' A changed or added page becomes Data_Delete_Change, which GetImageIndex
-                        ' shows as not registered. An unedited or changed page becomes
-                        ' Data_Delete.
-                        Case Device.Common.CEnumDefine.EEditFlag.Data_Change2
-                            objProgramPageName.EditFlag = Device.Common.CEnumDefine.EEditFlag.Data_Delete_Change
-                        Case Device.Common.CEnumDefine.EEditFlag.Data_Add, Device.Common.CEnumDefine.EEditFlag.Data_Delete_Change2
-                            objProgramPageName.EditFlag = Device.Common.CEnumDefine.EEditFlag.Data_Delete_Change
+                        Case Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Registered
+                            objProgramPageName.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
+                        ' An added page becomes NotRegistered, which GetImageIndex shows as not
+                        ' registered. A registered or modified page becomes Deleted.
+                        Case Device.Common.CEnumDefine.EEditFlag.Appended
+                            objProgramPageName.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                        Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.OnError
+                            objProgramPageName.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     End Select
                     objProgramPageName.SetDefault(False)
                     Me.DispListViewItem(Me.lstTitle.SelectedItems.Item(intCounter))
@@ -398,13 +397,13 @@ Namespace GUI.MdiChild.AddressSetting
                         If objDialog.EditPageName.Item(intIndex).Name.Equals(GetOriginalInfo(intIndex).Name) Then
                             .EditFlag = oldEditFlag
                         Else
-                            ' UnEdited becomes Data_Change and Data_Delete_Change becomes
-                            ' Data_Change2. Other flags stay as they are.
+                            ' Registered becomes Modified and NotRegistered becomes Appended. Other
+                            ' flags stay as they are.
                             Select Case oldEditFlag
-                                Case Device.Common.CEnumDefine.EEditFlag.Data_UnEdited
-                                    .EditFlag = Device.Common.CEnumDefine.EEditFlag.Data_Change
-                                Case Device.Common.CEnumDefine.EEditFlag.Data_Delete_Change
-                                    .EditFlag = Device.Common.CEnumDefine.EEditFlag.Data_Change2
+                                Case Device.Common.CEnumDefine.EEditFlag.Registered
+                                    .EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
+                                Case Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                                    .EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                             End Select
                         End If
 

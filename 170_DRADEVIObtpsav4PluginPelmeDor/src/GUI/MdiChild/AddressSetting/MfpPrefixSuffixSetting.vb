@@ -72,7 +72,7 @@ Public Class MfpPrefixSuffixSetting
 
     ''' <summary>
     ''' The list row for an index covers both the prefix entry and the suffix entry. The getter
-    ''' merges their flags: both NoEntry gives NoEntry, one Registered with the other NoEntry gives
+    ''' merges their flags: both NotRegistered gives NotRegistered, one Registered with the other NotRegistered gives
     ''' Registered, and any other pair gives the prefix flag. The setter writes the same flag to
     ''' both entries, which keeps them in step after any change made here.
     ''' </summary>
@@ -80,13 +80,13 @@ Public Class MfpPrefixSuffixSetting
         Get
             Dim ePrefixFlag As EEditFlag = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(intIndex).EditFlag
             Dim eSuffixFlag As EEditFlag = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(intIndex).EditFlag
-            If ePrefixFlag = EEditFlag.NoEntry And eSuffixFlag = EEditFlag.NoEntry Then
-                Return EEditFlag.NoEntry
+            If ePrefixFlag = EEditFlag.NotRegistered And eSuffixFlag = EEditFlag.NotRegistered Then
+                Return EEditFlag.NotRegistered
             End If
-            If ePrefixFlag = EEditFlag.Registered And eSuffixFlag = EEditFlag.NoEntry Then
+            If ePrefixFlag = EEditFlag.Registered And eSuffixFlag = EEditFlag.NotRegistered Then
                 Return EEditFlag.Registered
             End If
-            If ePrefixFlag = EEditFlag.NoEntry And eSuffixFlag = EEditFlag.Registered Then
+            If ePrefixFlag = EEditFlag.NotRegistered And eSuffixFlag = EEditFlag.Registered Then
                 Return EEditFlag.Registered
             End If
             Return ePrefixFlag
@@ -99,7 +99,7 @@ Public Class MfpPrefixSuffixSetting
     End Property
 
     ''' <summary>
-    ''' Reads the originally loaded data. Any pair that is not NoEntry on both sides counts as
+    ''' Reads the originally loaded data. Any pair that is not NotRegistered on both sides counts as
     ''' Registered, so the other flag values never come back from here.
     ''' </summary>
     Private ReadOnly Property OriginalEditFlagData(ByVal intIndex As Integer) As EEditFlag
@@ -108,8 +108,8 @@ Public Class MfpPrefixSuffixSetting
             objScan = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan
 
             Dim EditFlagData As EEditFlag
-            If objScan.PrefixSettingList(intIndex).EditFlag = EEditFlag.NoEntry And objScan.SuffixSettingList(intIndex).EditFlag = EEditFlag.NoEntry Then
-                EditFlagData = EEditFlag.NoEntry
+            If objScan.PrefixSettingList(intIndex).EditFlag = EEditFlag.NotRegistered And objScan.SuffixSettingList(intIndex).EditFlag = EEditFlag.NotRegistered Then
+                EditFlagData = EEditFlag.NotRegistered
             Else
                 EditFlagData = EEditFlag.Registered
             End If
@@ -173,11 +173,11 @@ Public Class MfpPrefixSuffixSetting
     Private Function GetImageIndex(ByVal intIndex As Integer) As Integer
         Dim intImageIndex As Integer = IMAGE_INDEX_NO_ENTRY
         Select Case EditFlagData(intIndex)
-            Case EEditFlag.NoEntry
+            Case EEditFlag.NotRegistered
                 intImageIndex = IMAGE_INDEX_NO_ENTRY
-            Case EEditFlag.delete
+            Case EEditFlag.Deleted
                 intImageIndex = IMAGE_INDEX_DELETE
-            Case EEditFlag.disabled
+            Case EEditFlag.OnError
                 intImageIndex = IMAGE_INDEX_NO_ENTRY
             Case Else
                 intImageIndex = IMAGE_INDEX_REGISTED
@@ -271,16 +271,16 @@ Public Class MfpPrefixSuffixSetting
                 Dim intIndex As Integer
                 intIndex = CInt(lstData.SelectedItems(0).Tag)
                 Select Case EditFlagData(intIndex)
-                    ' An entry that is already marked delete or has no entry has nothing left to
+                    ' An entry that is already Deleted or has no entry has nothing left to
                     ' clear.
-                    Case EEditFlag.delete, EEditFlag.NoEntry
+                    Case EEditFlag.Deleted, EEditFlag.NotRegistered
                         SetEnabledDeleteButton(False)
                     Case Else
                         SetEnabledDeleteButton(True)
                 End Select
             ' Editing with more than one row selected is blocked because the edit dialog handles
             ' only the first selected row. Delete stays enabled if any selected row's prefix flag
-            ' is Modify, disabled, Registered or ModifyAndRegistered.
+            ' is Modified, OnError, Registered or Appended.
             Case Else
                 SetEnabledEditButton(False)
                 SetEnabledDeleteButton(isEnableDeleteButton)
@@ -328,16 +328,16 @@ Public Class MfpPrefixSuffixSetting
 
             For i As Integer = 0 To lstData.SelectedItems.Count - 1
                 intIndex = CInt(lstData.SelectedItems(i).Tag)
-                ' An entry that exists on the device (Modify, Registered) is marked delete. An
-                ' entry that was never registered there goes back to NoEntry. Entries already
-                ' marked delete or NoEntry keep their flag, but their text is still cleared below.
+                ' An entry that exists on the device (Modified, Registered) is marked Deleted. An
+                ' entry that was never registered there goes back to NotRegistered. Entries already
+                ' Deleted or NotRegistered keep their flag, but their text is still cleared below.
                 Select Case EditFlagData(intIndex)
-                    Case EEditFlag.Modify, EEditFlag.Registered
-                        EditFlagData(intIndex) = EEditFlag.delete
-                    Case EEditFlag.ModifyAndRegistered
-                        EditFlagData(intIndex) = EEditFlag.NoEntry
-                    Case EEditFlag.disabled, EEditFlag.ModifyAndDisabled
-                        EditFlagData(intIndex) = EEditFlag.NoEntry
+                    Case EEditFlag.Modified, EEditFlag.Registered
+                        EditFlagData(intIndex) = EEditFlag.Deleted
+                    Case EEditFlag.Appended
+                        EditFlagData(intIndex) = EEditFlag.NotRegistered
+                    Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
+                        EditFlagData(intIndex) = EEditFlag.NotRegistered
                 End Select
                 PrefixData(intIndex) = ""
                 SuffixData(intIndex) = ""
@@ -369,14 +369,14 @@ Public Class MfpPrefixSuffixSetting
                     .EditScan.SuffixSettingList(intIndex).Equals(m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(intIndex)) Then
                     EditFlagData(intIndex) = iEditFlag
                 Else
-                    ' Registered becomes Modify and NoEntry becomes ModifyAndRegistered.
+                    ' Registered becomes Modified and NotRegistered becomes Appended.
                     ' OriginalEditFlagData returns only these two values, so no other case is
                     ' needed.
                     Select Case iEditFlag
                         Case EEditFlag.Registered
-                            EditFlagData(intIndex) = EEditFlag.Modify
-                        Case EEditFlag.NoEntry
-                            EditFlagData(intIndex) = EEditFlag.ModifyAndRegistered
+                            EditFlagData(intIndex) = EEditFlag.Modified
+                        Case EEditFlag.NotRegistered
+                            EditFlagData(intIndex) = EEditFlag.Appended
                     End Select
                 End If
 
@@ -403,7 +403,7 @@ Public Class MfpPrefixSuffixSetting
             For i As Integer = 0 To .SelectedItems.Count - 1
                 intIndex = .SelectedItems(i).Index
                 With m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(intIndex)
-                    If .EditFlag = EEditFlag.Modify Or .EditFlag = EEditFlag.disabled Or .EditFlag = EEditFlag.Registered Or .EditFlag = EEditFlag.ModifyAndRegistered Then
+                    If .EditFlag = EEditFlag.Modified Or .EditFlag = EEditFlag.OnError Or .EditFlag = EEditFlag.Registered Or .EditFlag = EEditFlag.Appended Then
                         Return True
                     End If
                 End With

@@ -357,7 +357,7 @@ Namespace GUI.MdiChild.AddressSetting
                         Dim objProgramKey As CProgramKey = SelectedObject(0)
 
                         ' A removed slot cannot be edited until it is filled again by paste.
-                        If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Removed Then
+                        If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Deleted Then
                             'Remove状態
                             SetEnabledEditButton(False)
                         Else
@@ -378,7 +378,7 @@ Namespace GUI.MdiChild.AddressSetting
                             SetEnabledDeleteButton(False)
                             '複写は、不可能
                             SetEnabledCopyButton(False)
-                            If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Removed Then
+                            If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Deleted Then
                                 'Remove状態
                                 SetEnabledPasteButton(False)
                             Else
@@ -826,7 +826,7 @@ Namespace GUI.MdiChild.AddressSetting
             Dim objProgramKey As CProgramKey
 
             Select Case GetOriginalInfo(intIndex).EditFlag
-                Case CEnumDefine.EEditFlag.Added
+                Case CEnumDefine.EEditFlag.NotRegistered
 
                     '編集対象のコピーを作成する
                     objProgramKey = objEditProgramKey.Copy()
@@ -835,14 +835,14 @@ Namespace GUI.MdiChild.AddressSetting
                     Utility.CProgramKey.SettingDefault(objProgramKey)
 
                     'フラグはサーバー登録状態に戻す
-                    objProgramKey.EditFlag = CEnumDefine.EEditFlag.Added
+                    objProgramKey.EditFlag = CEnumDefine.EEditFlag.NotRegistered
 
                     Return objProgramKey
 
-                Case CEnumDefine.EEditFlag.UpDate
+                Case CEnumDefine.EEditFlag.Registered
 
                     '編集対象のフラグが活性化である場合
-                    If objEditProgramKey.EditFlag = CEnumDefine.EEditFlag.Removed _
+                    If objEditProgramKey.EditFlag = CEnumDefine.EEditFlag.Deleted _
                     Then
 
                         '編集対象のコピーを作成する
@@ -851,7 +851,7 @@ Namespace GUI.MdiChild.AddressSetting
                         'コピー先をデフォルト値に設定する
                         Utility.CProgramKey.SettingDefault(objProgramKey)
 
-                        objProgramKey.EditFlag = CEnumDefine.EEditFlag.UpDate
+                        objProgramKey.EditFlag = CEnumDefine.EEditFlag.Registered
 
                         Return objProgramKey
 
@@ -960,12 +960,12 @@ Namespace GUI.MdiChild.AddressSetting
                                 .EditProgramKey.EditFlag() = oEditFlag
                             Else
                                 Select Case oEditFlag
-                                    Case CEnumDefine.EEditFlag.UpDate
+                                    Case CEnumDefine.EEditFlag.Registered
                                         'Removed→Add→Changeに戻った場合はフラグを編集に設定
-                                        .EditProgramKey.EditFlag() = CEnumDefine.EEditFlag.None
-                                    Case CEnumDefine.EEditFlag.Added
+                                        .EditProgramKey.EditFlag() = CEnumDefine.EEditFlag.Modified
+                                    Case CEnumDefine.EEditFlag.NotRegistered
                                         'サーバー登録データの場合はフラグを編集に設定
-                                        .EditProgramKey.EditFlag() = CEnumDefine.EEditFlag.Changed
+                                        .EditProgramKey.EditFlag() = CEnumDefine.EEditFlag.Appended
                                 End Select
                             End If
 
@@ -1047,12 +1047,12 @@ Namespace GUI.MdiChild.AddressSetting
                                 objProgramKey.EditFlag = oEditFlag
                             Else
                                 Select Case oEditFlag
-                                    Case CEnumDefine.EEditFlag.UpDate
+                                    Case CEnumDefine.EEditFlag.Registered
                                         'Removed→Add→Changeに戻った場合はフラグを編集に設定
-                                        objProgramKey.EditFlag() = CEnumDefine.EEditFlag.None
-                                    Case CEnumDefine.EEditFlag.Added
+                                        objProgramKey.EditFlag() = CEnumDefine.EEditFlag.Modified
+                                    Case CEnumDefine.EEditFlag.NotRegistered
                                         'サーバー登録データの場合はフラグを編集に設定
-                                        objProgramKey.EditFlag() = CEnumDefine.EEditFlag.Changed
+                                        objProgramKey.EditFlag() = CEnumDefine.EEditFlag.Appended
                                 End Select
 
                             End If
@@ -1195,18 +1195,18 @@ Namespace GUI.MdiChild.AddressSetting
                     objProgramKey = Me.SelectedObject(intDeleteIndex)
 
                     With objProgramKey
-                        ' None and UpDate become Removed. Changed, ReMaked and ReAdded fall back
-                        ' to Added. Added and Removed keep their flag, so deleting an already
-                        ' empty slot again changes no flag.
+                        ' Modified and Registered become Deleted. Appended, OnError and
+                        ' OnErrorDuplicate fall back to NotRegistered. NotRegistered and Deleted
+                        ' keep their flag, so deleting an already empty slot again changes no flag.
                         Select Case .EditFlag
-                            Case CEnumDefine.EEditFlag.None, CEnumDefine.EEditFlag.UpDate
-                                .EditFlag = CEnumDefine.EEditFlag.Removed
+                            Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
+                                .EditFlag = CEnumDefine.EEditFlag.Deleted
 
-                            Case CEnumDefine.EEditFlag.Changed
-                                .EditFlag = CEnumDefine.EEditFlag.Added
+                            Case CEnumDefine.EEditFlag.Appended
+                                .EditFlag = CEnumDefine.EEditFlag.NotRegistered
 
-                            Case CEnumDefine.EEditFlag.ReMaked, CEnumDefine.EEditFlag.ReAdded
-                                .EditFlag = CEnumDefine.EEditFlag.Added
+                            Case CEnumDefine.EEditFlag.OnError, CEnumDefine.EEditFlag.OnErrorDuplicate
+                                .EditFlag = CEnumDefine.EEditFlag.NotRegistered
                         End Select
 
                         .Name = ""
@@ -1335,7 +1335,7 @@ Namespace GUI.MdiChild.AddressSetting
                     ' same key number.
                     .Item(intObjectIndex) = objProgramKeyPaste(intCount).Copy
                     With .Item(intObjectIndex)
-                        .EditFlag = CEnumDefine.EEditFlag.Changed
+                        .EditFlag = CEnumDefine.EEditFlag.Appended
                         ' The key number comes from the target slot, never from the copied entry,
                         ' so pasting to a different key does not carry the source key number
                         ' along.

@@ -121,12 +121,12 @@ Public Class MfpTextSetting
     ''' <param name="objContentSetting">本文設定情報オブジェクト</param>
     ''' <returns>リストアイコンのインデックス値</returns>
     Private Function GetImageIndex(ByVal objContentSetting As Device.AdminSetting.Permanent.Parameter.CContentSetting) As Integer
-        ' eNoEntry and eDelete are checked before IsEntry. A body marked for deletion shows the
+        ' NotRegistered and Deleted are checked before IsEntry. A body marked for deletion shows the
         ' delete icon even if IsEntry is still True.
         Select Case objContentSetting.EditFlag
-            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.eNoEntry
+            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 Return IMAGE_INDEX_NO_ENTRY
-            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.eDelete
+            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Return IMAGE_INDEX_DELETE
             Case Else
                 Select Case objContentSetting.IsEntry
@@ -452,14 +452,14 @@ Public Class MfpTextSetting
                 Select Case objTitle.EditFlag
                     ' A body that existed (edited or not) is marked eDelete. A body that was only
                     ' added reverts to eNoEntry. An eDelete or eNoEntry flag is left unchanged.
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.eEdit, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.eNoEdit
-                        objTitle.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.eDelete
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
+                        objTitle.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.eAdd
-                        objTitle.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.eNoEntry
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
+                        objTitle.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.eAddDefault, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.eEditDefault
-                        objTitle.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.eNoEntry
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnError, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                        objTitle.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
                 ' Runs for every selected body, whatever its flag.
                 objTitle.SetDefault(False)
@@ -537,11 +537,11 @@ Public Class MfpTextSetting
                     ' Only eNoEdit and eNoEntry move to a changed state. eEdit, eAdd and the other
                     ' flags are left as they are.
                     Select Case eOriginalEditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.eNoEdit
-                            objTitle.EditFlag = Device.Common.CEnumDefine.EEditFlag.eEdit
+                        Case Device.Common.CEnumDefine.EEditFlag.Registered
+                            objTitle.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
 
-                        Case Device.Common.CEnumDefine.EEditFlag.eNoEntry
-                            objTitle.EditFlag = Device.Common.CEnumDefine.EEditFlag.eAdd
+                        Case Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                            objTitle.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                     End Select
                 End If
 

@@ -122,7 +122,7 @@ Partial Public Class MfpTitleSetting
 
         With objSubjectSetting
             Select Case .EditFlag
-                Case CEnumDefine.EEditFlag.DeletedOnMemory
+                Case CEnumDefine.EEditFlag.NotRegistered
                     intImageIndex = IMAGE_INDEX_NO_ENTRY
                 Case CEnumDefine.EEditFlag.Deleted
                     intImageIndex = IMAGE_INDEX_DELETE
@@ -361,16 +361,16 @@ Partial Public Class MfpTitleSetting
 
                 ' Get edit flag
                 Select Case objSubjectSetting.EditFlag
-                    ' Entered and InitialValue_Entered become Deleted. The other listed flags
-                    ' become DeletedOnMemory, and any unlisted flag is left unchanged.
-                    Case CEnumDefine.EEditFlag.Entered, CEnumDefine.EEditFlag.InitialValue_Entered
+                    ' Modified and Registered become Deleted. The other listed flags
+                    ' become NotRegistered, and any unlisted flag is left unchanged.
+                    Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
                         objSubjectSetting.EditFlag = CEnumDefine.EEditFlag.Deleted
 
-                    Case CEnumDefine.EEditFlag.EnteredOnMemory
-                        objSubjectSetting.EditFlag = CEnumDefine.EEditFlag.DeletedOnMemory
+                    Case CEnumDefine.EEditFlag.Appended
+                        objSubjectSetting.EditFlag = CEnumDefine.EEditFlag.NotRegistered
 
-                    Case CEnumDefine.EEditFlag.InitialValue_Deleted, CEnumDefine.EEditFlag.NoEntry
-                        objSubjectSetting.EditFlag = CEnumDefine.EEditFlag.DeletedOnMemory
+                    Case CEnumDefine.EEditFlag.OnError, CEnumDefine.EEditFlag.OnErrorDuplicate
+                        objSubjectSetting.EditFlag = CEnumDefine.EEditFlag.NotRegistered
 
                 End Select
 
@@ -456,10 +456,10 @@ Partial Public Class MfpTitleSetting
                 If dlg.EditScan.SubjectSettingList(intEditIndex).SubjectTitle.Equals(Me.GetOriginalInfo(intEditIndex).SubjectTitle) = False Then
                     ' 編集フラグを更新する
                     Select Case intEditFlag
-                        Case CEnumDefine.EEditFlag.InitialValue_Entered
-                            SubjectSetting.EditFlag = CEnumDefine.EEditFlag.Entered
-                        Case CEnumDefine.EEditFlag.DeletedOnMemory
-                            SubjectSetting.EditFlag = CEnumDefine.EEditFlag.EnteredOnMemory
+                        Case CEnumDefine.EEditFlag.Registered
+                            SubjectSetting.EditFlag = CEnumDefine.EEditFlag.Modified
+                        Case CEnumDefine.EEditFlag.NotRegistered
+                            SubjectSetting.EditFlag = CEnumDefine.EEditFlag.Appended
                     End Select
                 Else
                     SubjectSetting.EditFlag = intEditFlag

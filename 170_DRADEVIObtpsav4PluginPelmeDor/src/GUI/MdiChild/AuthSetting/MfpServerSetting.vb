@@ -565,14 +565,14 @@ Public Class MfpServerSetting
                 ' パターン：新規一覧を削除ボタンをクリックする場合
                 Select Case objAuthenticationServerInfo.EditFlag
                     ' A saved row is only marked Deleted, so the removal can still be saved or
-                    ' reverted. A row that was never saved (Added, Imported, Copied) becomes
-                    ' NotExisted. Rows already Deleted or NotExisted keep their flag.
-                    Case CEnumDefine.EEditFlag.Edited, CEnumDefine.EEditFlag.NotEdited    ' 登録済みの一覧に対して削除ボタンをクリックする場合
+                    ' reverted. A row that was never saved (Appended, or in error) becomes
+                    ' NotRegistered. Rows already Deleted or NotRegistered keep their flag.
+                    Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered    ' 登録済みの一覧に対して削除ボタンをクリックする場合
                         objAuthenticationServerInfo.EditFlag = CEnumDefine.EEditFlag.Deleted
-                    Case CEnumDefine.EEditFlag.Added    ' 追加中の一覧に対して削除ボタンをクリックする場合
-                        objAuthenticationServerInfo.EditFlag = CEnumDefine.EEditFlag.NotExisted
-                    Case CEnumDefine.EEditFlag.Imported, CEnumDefine.EEditFlag.Copied
-                        objAuthenticationServerInfo.EditFlag = CEnumDefine.EEditFlag.NotExisted
+                    Case CEnumDefine.EEditFlag.Appended    ' 追加中の一覧に対して削除ボタンをクリックする場合
+                        objAuthenticationServerInfo.EditFlag = CEnumDefine.EEditFlag.NotRegistered
+                    Case CEnumDefine.EEditFlag.OnError, CEnumDefine.EEditFlag.OnErrorDuplicate
+                        objAuthenticationServerInfo.EditFlag = CEnumDefine.EEditFlag.NotRegistered
                 End Select
                 'デフォルトの削除時
                 If objAuthenticationServerInfo.IsDefault(myDefaultNumber) Then
@@ -776,42 +776,42 @@ Public Class MfpServerSetting
             With objServerSetting.AuthenticationServerInfoList(intLoop)
                 Select Case .EditFlag
                     ' Added rows, and rows with flags not listed here, keep their flag.
-                    Case CEnumDefine.EEditFlag.Added
+                    Case CEnumDefine.EEditFlag.Appended
 
                     ' Both rows whose role moved (old and new default, old and new alternate)
                     ' become Edited. A role that did not move changes nothing.
-                    Case CEnumDefine.EEditFlag.NotEdited
+                    Case CEnumDefine.EEditFlag.Registered
                         If intLoop = intNewDefaultServer Or intLoop = intOriginalDefaultServer Then
                             If intNewDefaultServer <> intOriginalDefaultServer Then
-                                .EditFlag = CEnumDefine.EEditFlag.Edited
+                                .EditFlag = CEnumDefine.EEditFlag.Modified
                             End If
                         End If
                         If intLoop = intNewAlternativeServer Or intLoop = intOriginalAlternativeServer Then
                             If intNewAlternativeServer <> intOriginalAlternativeServer Then
-                                .EditFlag = CEnumDefine.EEditFlag.Edited
+                                .EditFlag = CEnumDefine.EEditFlag.Modified
                             End If
                         End If
                     ' When the default did not move, an Edited row returns to NotEdited as soon as
                     ' it equals its saved row. When the default did move, rows outside the default
                     ' change, or outside the alternate change, are compared the same way.
-                    Case CEnumDefine.EEditFlag.Edited
+                    Case CEnumDefine.EEditFlag.Modified
                         If intNewDefaultServer = intOriginalDefaultServer Then
                             If objServerSetting.AuthenticationServerInfoList(intLoop).Equals( _
                                objOriginalServerSetting.AuthenticationServerInfoList(intLoop)) Then
-                                .EditFlag = CEnumDefine.EEditFlag.NotEdited
+                                .EditFlag = CEnumDefine.EEditFlag.Registered
                             End If
                         Else
                             If intLoop <> intNewDefaultServer And intLoop <> intOriginalDefaultServer Then
                                 If objServerSetting.AuthenticationServerInfoList(intLoop).Equals( _
                                     objOriginalServerSetting.AuthenticationServerInfoList(intLoop)) Then
-                                    .EditFlag = CEnumDefine.EEditFlag.NotEdited
+                                    .EditFlag = CEnumDefine.EEditFlag.Registered
                                 End If
                             End If
 
                             If intLoop <> intNewAlternativeServer And intLoop <> intOriginalAlternativeServer Then
                                 If objServerSetting.AuthenticationServerInfoList(intLoop).Equals( _
                                     objOriginalServerSetting.AuthenticationServerInfoList(intLoop)) Then
-                                    .EditFlag = CEnumDefine.EEditFlag.NotEdited
+                                    .EditFlag = CEnumDefine.EEditFlag.Registered
                                 End If
                             End If
                         End If
@@ -843,7 +843,7 @@ Public Class MfpServerSetting
         Select Case GetObject(intSelectedIndex).EditFlag
             ' An empty or deleted slot has no usable server type yet, so the type is chosen first,
             ' preset to ActiveDirectory. Cancelling leaves the whole handler.
-            Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.NotExisted
+            Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.NotRegistered
                 Try
                     With objFSelectMode
                         .AuthServerType = "ActiveDirectory"
@@ -1018,10 +1018,10 @@ Public Class MfpServerSetting
             objAuthenticationServerInfo.EditFlag = OriginalEditFlag
         Else
             Select Case OriginalEditFlag
-                Case CEnumDefine.EEditFlag.NotEdited
-                    objAuthenticationServerInfo.EditFlag = CEnumDefine.EEditFlag.Edited
-                Case CEnumDefine.EEditFlag.NotExisted
-                    objAuthenticationServerInfo.EditFlag = CEnumDefine.EEditFlag.Added
+                Case CEnumDefine.EEditFlag.Registered
+                    objAuthenticationServerInfo.EditFlag = CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    objAuthenticationServerInfo.EditFlag = CEnumDefine.EEditFlag.Appended
             End Select
         End If
         ' The list slot is replaced with the dialog's object. This is the only point where an edit

@@ -341,7 +341,7 @@ Public Class MfpTrackSetting
 
             With objEdit
                 .IsDisplayValue = False
-                .EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Empty
+                .EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             End With
 
             With objFEdit
@@ -485,11 +485,11 @@ Public Class MfpTrackSetting
             ' track did not exist there and stays Appended. Otherwise the track is compared
             ' against its baseline entry at the same index.
             If Not Utility.CTrack.Validator(m_DeviceInfo.DeviceData.Authentication.AuthSetting, m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Security, objSelect, intIndex, m_DeviceInfo.DeviceData.Authentication.TrackCollection, strSelectIndex) Then
-                objSelect.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.ErrorDeleted
+                objSelect.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnError
             ElseIf intIndex + 1 > Me.GetOriginalCollection.Count Then
                 objSelect.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
             ElseIf objSelect.Equals(GetOriginalInfo(intIndex)) = True Then
-                objSelect.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Unchanged
+                objSelect.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
             Else
                 objSelect.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
             End If
@@ -600,7 +600,7 @@ Public Class MfpTrackSetting
                 If intListIndex + 1 > Me.GetOriginalCollection.Count Then
                     .EditTrackInfo.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
                 ElseIf .EditTrackInfo.Equals(Me.GetOriginalInfo(intListIndex)) = True Then
-                    .EditTrackInfo.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Unchanged
+                    .EditTrackInfo.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
                 Else
                     .EditTrackInfo.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
@@ -1000,16 +1000,16 @@ Public Class MfpTrackSetting
 
 #Region " 選択されているデータの中にエラーがあれば、コピー・編集・削除ボタンを不許可にする "
     ''' <summary>
-    ''' ErrorDeleted and ErrorEtc rows count as errors. Any other flag does not.
+    ''' OnError and OnErrorDuplicate rows count as errors. Any other flag does not.
     ''' </summary>
     Private Function isSelectedErrorData() As Boolean
         With Me.lstTrack
             Dim lvi As System.Windows.Forms.ListViewItem
             For Each lvi In .SelectedItems
                 Select Case (Me.GetObject(Me.GetObjectIndex(lvi)).EditFlag)
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.ErrorDeleted
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnError
                         Return True
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.ErrorEtc
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                         Return True
                 End Select
             Next
@@ -1522,7 +1522,7 @@ Public Class MfpTrackSetting
                                                  m_DeviceInfo.DeviceData.Authentication.TrackCollection(intUpdateCount), intUpdateCount, _
                                                  m_DeviceInfo.DeviceData.Authentication.TrackCollection, _
                                                  StrMessage) Then
-                    m_DeviceInfo.DeviceData.Authentication.TrackCollection(intUpdateCount).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.ErrorDeleted
+                    m_DeviceInfo.DeviceData.Authentication.TrackCollection(intUpdateCount).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnError
                 End If
             End With
             ' After a reused row, the search resumes at the next row. After an append, intModify
@@ -1640,11 +1640,11 @@ Public Class MfpTrackSetting
                         ' numeric for the CInt lookup.
                         If .AuthUserSetting.AuthNo.Equals("") = False Then
                             objCUserInfo = Me.m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(.AuthUserSetting.AuthNo)).Copy()
-                            ' Only Unchanged and Modified are re-derived from the baseline user.
-                            ' An Unchanged user becomes Modified if clearing the track made it
-                            ' differ, and a Modified user returns to Unchanged if it now matches
+                            ' Only Registered and Modified are re-derived from the baseline user.
+                            ' A Registered user becomes Modified if clearing the track made it
+                            ' differ, and a Modified user returns to Registered if it now matches
                             ' the baseline again. Appended and error flags are not touched.
-                            If .EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Unchanged Then
+                            If .EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered Then
                                 If objCUserInfo IsNot Nothing Then
                                     If Not .Equals(objCUserInfo) Then
                                         .EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -1653,7 +1653,7 @@ Public Class MfpTrackSetting
                             ElseIf .EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified Then
                                 If objCUserInfo IsNot Nothing Then
                                     If .Equals(objCUserInfo) Then
-                                        .EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Unchanged
+                                        .EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
                                     End If
                                 End If
                             End If

@@ -323,7 +323,7 @@ Partial Public Class MfpUserSetting
                 .OriginalUserInfo = objDefaultUserInfo.Copy()
                 .UserBoxCount = 0
                 If .ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    .EditUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add
+                    .EditUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                     .EditUserInfo.IsDisplayValue = True
                     m_DeviceInfo.DeviceData.Authentication.UserCollection.Add(.EditUserInfo)
                     ' The entry count after adding is used as the 1-based row of the new user. For
@@ -475,18 +475,18 @@ Partial Public Class MfpUserSetting
             ' Validation gets the whole UserCollection and this user's position. A failure marks
             ' only this user as Error and does not stop the loop.
             If CUser.Validator(objUserInfo, m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Security, m_DeviceInfo.DeviceData.Authentication.AuthSetting, intObjectIndex, m_DeviceInfo.DeviceData.Authentication.UserCollection, m_DeviceInfo.DeviceData.Authentication.TrackCollection, CUser.IsVisibleTrackSetting(m_DeviceInfo), strError, m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting) = False Then
-                objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Error
+                objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.OnError
             Else
                 ' A position past the end of the original collection means the user was added in
                 ' this session, so it stays Add. Otherwise the flag is Normal when the user equals
                 ' the original and Edit when it differs.
                 If intObjectIndex + 1 > Me.GetOriginalCollection().Count Then
-                    objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add
+                    objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                 Else
                     If objUserInfo.Equals(Me.GetOriginalInfo(intObjectIndex)) Then
-                        objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Normal
+                        objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                     Else
-                        objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Edit
+                        objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
                 End If
             End If
@@ -614,7 +614,7 @@ Partial Public Class MfpUserSetting
             If Me.GetObject(intObjectIndex).IsError() Then
                 objOriginalInfo = New DataObjectV62.Device.UserAuth.CUserInfo()
                 objOriginalInfo.SetDefault()
-            ElseIf Me.GetObject(intObjectIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.Add Then
+            ElseIf Me.GetObject(intObjectIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended Then
                 objOriginalInfo = New DataObjectV62.Device.UserAuth.CUserInfo()
                 objOriginalInfo.SetDefault()
             Else
@@ -628,12 +628,12 @@ Partial Public Class MfpUserSetting
                 ' The flag follows the same rule as SetList: past the original collection means
                 ' Add, equal to the original means Normal, and anything else is Edit.
                 If intObjectIndex + 1 > Me.GetOriginalCollection().Count Then
-                    .EditUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add
+                    .EditUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                 Else
                     If .EditUserInfo.Equals(GetOriginalInfo(intObjectIndex)) Then
-                        .EditUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Normal
+                        .EditUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                     Else
-                        .EditUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Edit
+                        .EditUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
                 End If
                 Me(intObjectIndex) = .EditUserInfo
@@ -699,10 +699,10 @@ Partial Public Class MfpUserSetting
                 objDeviceBox.UserBoxList(i).CreateInf.UserName.Equals(objUser.AuthUserSetting.UserName) AndAlso _
                 objDeviceBox.UserBoxList(i).ComInf.BoxAttribute.Attribute = "Private" Then
                 If BoxOption = "Delete" Then
-                    objDeviceBox.UserBoxList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Delete
+                    objDeviceBox.UserBoxList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
                     blnUpdated = True
                 ElseIf BoxOption = "Public" Then
-                    objDeviceBox.UserBoxList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Edit
+                    objDeviceBox.UserBoxList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                     objDeviceBox.UserBoxList(i).ComInf.BoxAttribute.Attribute = "Public"
                     objDeviceBox.UserBoxList(i).CreateInf.UserName = ""
                     blnUpdated = True
@@ -786,7 +786,7 @@ Partial Public Class MfpUserSetting
                     lstUser.Items(i).Remove()
                 Else
                     With objUserInfo
-                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Delete
+                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
                         .AuthUserSetting.AuthNo = strAuthNo
                         ' When no selected user owned a box, no box dialog was shown. The user is
                         ' still saved with "Public" as the box operation.
@@ -953,7 +953,7 @@ Partial Public Class MfpUserSetting
         Dim objListViewItem As ListViewItem
         For Each objListViewItem In Me.lstUser.SelectedItems
             Select Case Me.GetObject(Me.GetObjectIndex(objListViewItem)).EditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.ReferDelete, Device.Common.CEnumDefine.EEditFlag.Error
+                Case Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate, Device.Common.CEnumDefine.EEditFlag.OnError
                     Return True
             End Select
         Next
@@ -1305,13 +1305,13 @@ Partial Public Class MfpUserSetting
                     ' A new user's AuthNo is the collection count after adding. For example, 5
                     ' users before the add gives AuthNo "6".
                     strAuthNo = (m_DeviceInfo.DeviceData.Authentication.UserCollection.Count).ToString
-                    e = Device.Common.CEnumDefine.EEditFlag.Add
+                    e = Device.Common.CEnumDefine.EEditFlag.Appended
                 Else
                     intAddIndex = intSearchIndex
-                    ' An overwritten slot keeps its existing AuthNo and is flagged Edit rather
-                    ' than Add.
+                    ' An overwritten slot keeps its existing AuthNo and is flagged Modified rather
+                    ' than Appended.
                     strAuthNo = .Item(intAddIndex).AuthUserSetting.AuthNo
-                    e = Device.Common.CEnumDefine.EEditFlag.Edit
+                    e = Device.Common.CEnumDefine.EEditFlag.Modified
                     .Item(intAddIndex) = objPasteUserInfoCollection.Item(intCount).Copy()
                 End If
                 With .Item(intAddIndex)
@@ -1329,7 +1329,7 @@ Partial Public Class MfpUserSetting
                                 CUser.IsVisibleTrackSetting(m_DeviceInfo), _
                                 strError, _
                                 m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting) = False Then
-                    .Item(intAddIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.Error
+                    .Item(intAddIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.OnError
                 End If
             End With
             intTargetObjectIndex = intSearchIndex + 1
@@ -1486,10 +1486,10 @@ Partial Public Class MfpUserSetting
                     objUserBase.UserAuthData.AuthData = strCardId
                     objUserBase.UserAuthData.CardType = strCardType
                     objUserBase.UserAuthData.DeviceAuthMethod = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod
-                    ' Only users with an original entry that now differ from it are flagged Edit.
+                    ' Only users with an original entry that now differ from it are flagged Modified.
                     ' Users added in this session keep their current flag.
                     If objOriginalInfo IsNot Nothing AndAlso Not (GetOriginalInfo(GetObjectIndex(objListViewItem))).Equals(objUserBase) Then
-                        objUserBase.EditFlag = Device.Common.CEnumDefine.EEditFlag.Edit
+                        objUserBase.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
                     Me.GetObject(Me.GetObjectIndex(objListViewItem)) = objUserBase
                 End If

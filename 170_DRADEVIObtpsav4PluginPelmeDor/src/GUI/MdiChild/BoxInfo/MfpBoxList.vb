@@ -154,13 +154,13 @@ Public Class MfpBoxList
                     ' status text set just below replaces it, so column 0 is always the status
                     ' column.
                     Dim lstItem As ListViewItem = .Items.Add(GetItemData(UserBoxObject(intIndex), 0))
-                    ' Any edit flag other than NewAdd or None is shown with the Comed status text.
-                    If (UserBoxObject(intIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.NewAdd) Then
-                        lstItem.Text = m_ParameterInfo.GetStatusMessage(Device.Common.CEnumDefine.EEditFlag.NewAdd)
-                    ElseIf (UserBoxObject(intIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.None) Then
-                        lstItem.Text = m_ParameterInfo.GetStatusMessage(Device.Common.CEnumDefine.EEditFlag.None)
+                    ' Any edit flag other than Appended or Registered is shown with the Modified status text.
+                    If (UserBoxObject(intIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended) Then
+                        lstItem.Text = m_ParameterInfo.GetStatusMessage(Device.Common.CEnumDefine.EEditFlag.Appended)
+                    ElseIf (UserBoxObject(intIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered) Then
+                        lstItem.Text = m_ParameterInfo.GetStatusMessage(Device.Common.CEnumDefine.EEditFlag.Registered)
                     Else
-                        lstItem.Text = m_ParameterInfo.GetStatusMessage(Device.Common.CEnumDefine.EEditFlag.Comed)
+                        lstItem.Text = m_ParameterInfo.GetStatusMessage(Device.Common.CEnumDefine.EEditFlag.Modified)
                     End If
                     With lstItem
                         ' ステータス列の追加

@@ -371,8 +371,8 @@ Namespace GUI.Setting.Authentication
                 ' Only a record still at None becomes Edit, so other edit flags such as Delete are
                 ' kept.
                 If blnTotal Or blnColor Or blnBw Then
-                    If .EditFlag = Device.Common.CEnumDefine.EEditFlag.None Then
-                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Edit
+                    If .EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
+                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
                 End If
             End With
@@ -410,8 +410,8 @@ Namespace GUI.Setting.Authentication
                     End If
                 End With
                 If blnTotal Or blnColor Or blnBw Then
-                    If .EditFlag = Device.Common.CEnumDefine.EEditFlag.None Then
-                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Edit
+                    If .EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
+                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
                 End If
 
@@ -462,13 +462,13 @@ Namespace GUI.Setting.Authentication
                     Exit Sub
                 End If
 
-                If .EditFlag = Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If .EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     Exit Sub
                 End If
 
                 .IsExecuteCounterClear = True
-                If .EditFlag = Device.Common.CEnumDefine.EEditFlag.None Then
-                    .EditFlag = Device.Common.CEnumDefine.EEditFlag.Edit
+                If .EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    .EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
 
             End With
@@ -482,13 +482,13 @@ Namespace GUI.Setting.Authentication
                     Exit Sub
                 End If
 
-                If .EditFlag = Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If .EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     Exit Sub
                 End If
 
                 .IsExecuteCounterClear = True
-                If .EditFlag = Device.Common.CEnumDefine.EEditFlag.None Then
-                    .EditFlag = Device.Common.CEnumDefine.EEditFlag.Edit
+                If .EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    .EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
 
             End With

@@ -73,10 +73,10 @@ Partial Public Class UCtlIconListAddress
             Select Case objAbbr.EditFlag
                 ' The literal 0 is the same value as IMAGE_INDEX_NO_ENTRY, so reference-only
                 ' entries look empty whatever their send mode is.
-                Case Device.Common.CEnumDefine.EEditFlag.EditFlag_Reference   '参照のみの場合
+                Case Device.Common.CEnumDefine.EEditFlag.NotRegistered   '参照のみの場合
                     'メモリの確保とダイレクトエントリは flag では管理できない
                     imageIndex = 0
-                Case Device.Common.CEnumDefine.EEditFlag.EditFlag_Delete   '削除の場合
+                Case Device.Common.CEnumDefine.EEditFlag.Deleted   '削除の場合
                     imageIndex = IMAGE_INDEX_DELETE
                 ' Only entries that are neither reference-only nor deleted get a send-mode icon.
                 ' This covers new or changed entries and any other flag value.
@@ -132,10 +132,10 @@ Partial Public Class UCtlIconListAddress
 
         With objGroupAbbr
             Select Case objGroupAbbr.EditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.EditFlag_Reference   '参照のみの場合
+                Case Device.Common.CEnumDefine.EEditFlag.NotRegistered   '参照のみの場合
                     'メモリの確保やダイレクトエントリはflagでは管理できない
                     imageIndex = 0
-                Case Device.Common.CEnumDefine.EEditFlag.EditFlag_Delete   '削除の場合
+                Case Device.Common.CEnumDefine.EEditFlag.Deleted   '削除の場合
                     imageIndex = IMAGE_INDEX_DELETE
                 Case Else   '変更した場合
                     imageIndex = IMAGE_INDEX_GroupScan    'ScanGroup
@@ -154,10 +154,10 @@ Partial Public Class UCtlIconListAddress
 
         With objProgramKey
             Select Case objProgramKey.EditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.EditFlag_Reference   '参照のみの場合
+                Case Device.Common.CEnumDefine.EEditFlag.NotRegistered   '参照のみの場合
                     'メモリの確保やダイレクトエントリはflagでは管理できない
                     imageIndex = 0
-                Case Device.Common.CEnumDefine.EEditFlag.EditFlag_Delete   '削除の場合
+                Case Device.Common.CEnumDefine.EEditFlag.Deleted   '削除の場合
                     imageIndex = IMAGE_INDEX_DELETE
                 Case Else   '変更した場合
                     Select Case .WhatIsMySendMode
