@@ -612,7 +612,7 @@ Partial Public Class CParameterInfo
         mySubjectListColumn = CSubjectContent.CreateListSubjectColumns()
         myContentListColumn = CSubjectContent.CreateListContentColumns()
 
-        myBoxListColumn = CBox.CreateListColumns()
+        myBoxListColumn = Utility.CBox.CreateListColumns()
 
         myDeviceBasicInfoColumn = CDeviceBasicInfo.CreateBasicListColumns()
         myDeviceLastAccessInfoColumn = CDeviceBasicInfo.CreateLastAccessListColumns()

@@ -346,7 +346,7 @@ Namespace GUI
             ' reaches the root directly and the result does not depend on the array order.
             For iloop = 0 To UBound(FunctionValueArray)
 
-                ' NotSelected nodes, and entries with no tree node, add nothing to their
+                ' NotRegistered nodes, and entries with no tree node, add nothing to their
                 ' ancestors.
                 If enmNodeEditFlag(iloop) = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered _
                     OrElse FunctionNodeArray(iloop) Is Nothing Then
@@ -363,7 +363,7 @@ Namespace GUI
                     If intParent <> -1 Then
 
                         ' OnError outranks Edited, and Edited outranks Nothing. A parent that is
-                        ' already OnError, or that is NotSelected, is never changed by its
+                        ' already OnError, or that is NotRegistered, is never changed by its
                         ' children.
                         Select Case enmNodeEditFlag(intParent)
                             Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -397,7 +397,7 @@ Namespace GUI
             For iloop = 0 To UBound(FunctionValueArray)
 
                 Select Case enmNodeEditFlag(iloop)
-                    ' NotSelected nodes keep their current text.
+                    ' NotRegistered nodes keep their current text.
                     Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
                         SetNodeText(CParameterInfo.NodeType.Normal, iloop)

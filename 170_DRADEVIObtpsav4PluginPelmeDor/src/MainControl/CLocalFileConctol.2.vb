@@ -3247,7 +3247,7 @@ Namespace MainControl
             ' EnableMultiple and EnableAndroid True.
             Select Case deviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType
 
-                Case DataObjectV62.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                Case DataObjectV62.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
 
                     With deviceInfo.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption
                         ' The biometric reader is marked present. The card reader and loadable

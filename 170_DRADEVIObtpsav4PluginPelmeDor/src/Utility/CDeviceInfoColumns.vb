@@ -43,17 +43,20 @@ Namespace Utility
         End Function
     End Class
 
+    ''' <summary>
+    ''' The counter list's four columns, in the order MfpCounterInfo fills each row: the group,
+    ''' the counter, its kind and the count.
+    ''' </summary>
     Public Class CDeviceCounterInfo
         Inherits CDeviceBasicInfo
 
         Public Shared Function CreateListColumns() As CListColumnCollection
-            Return CDeviceBasicInfo.CreateNameValueColumns("ListColumn_Value")
-        End Function
-    End Class
-
-    Public Class CBox
-        Public Shared Function CreateListColumns() As CListColumnCollection
-            Return CDeviceBasicInfo.CreateNameValueColumns("ListColumn_Value")
+            Dim objListColumnCollection As New CListColumnCollection
+            objListColumnCollection.Add(New CListColumn(0, Library.CResource.GetResource("ListColumn_CounterColorGroup", "", ""), 120, HorizontalAlignment.Left, True))
+            objListColumnCollection.Add(New CListColumn(1, Library.CResource.GetResource("ListColumn_CounterType", "", ""), 160, HorizontalAlignment.Left, True))
+            objListColumnCollection.Add(New CListColumn(2, Library.CResource.GetResource("ListColumn_CounterColorType", "", ""), 120, HorizontalAlignment.Left, True))
+            objListColumnCollection.Add(New CListColumn(3, Library.CResource.GetResource("ListColumn_CounterCount", "", ""), -2, HorizontalAlignment.Right, True))
+            Return objListColumnCollection
         End Function
     End Class
 

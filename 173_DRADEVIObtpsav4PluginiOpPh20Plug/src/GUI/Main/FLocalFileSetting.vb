@@ -22,8 +22,8 @@ Namespace GUI.Main
             ' The two vein readers plug-in 037 tells apart (AU-101, AU-102).
             BiometricAuth101
             BiometricAuth102
-#If IT5PH33PLUGIN Then
-            ' The card types plug-in 174 names besides: HID iClass, FeliCa Private, Android, several
+#If IT5PH33PLUGIN OrElse PELMEDOR Then
+            ' The card types plug-ins 174 and 170 name besides: HID iClass, FeliCa Private, Android, several
             ' types, and the extra card types 100 to 255 that a loadable driver adds.
             CardTypeHIDiClass
             CardTypeFelicaPrivate
@@ -366,4 +366,21 @@ Namespace GUI.Main
             End Get
         End Property
     End Class
+#If PELMEDOR Then
+
+    ''' <summary>The ID length of HID iClass cards (plug-in 170).</summary>
+    Public Class FLocalFileSettingHidIClass
+        Inherits FLocalFileSettingCard
+
+        Public Sub New(ByVal strHelpFolderPath As String)
+            InitFields("FLocalFileSettingHidIClass", New String() {"IdLength"}, New String() {""})
+        End Sub
+
+        Public ReadOnly Property IdLength() As String
+            Get
+                Return FieldText(0)
+            End Get
+        End Property
+    End Class
+#End If
 End Namespace

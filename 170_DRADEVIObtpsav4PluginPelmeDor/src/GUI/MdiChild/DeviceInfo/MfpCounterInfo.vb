@@ -43,7 +43,7 @@ Public Class MfpCounterInfo
         CFormUtility.SetListViewStyle(lstCounter, Nothing, Nothing, False)
         ' Column set and widths come from the parameter info. The width pass below depends on the
         ' widths set here.
-        CDeviceCounterInfo.ResetListColumns(m_ParameterInfo.DeviceCounterInfoColumn, lstCounter)
+        Utility.CDeviceCounterInfo.ResetListColumns(m_ParameterInfo.DeviceCounterInfoColumn, lstCounter)
 
 
         'リストの1番最後に幅を設定
