@@ -115,7 +115,7 @@ Namespace GUI
                         Case DataObjectV62.Device.Common.CEnumDefine.AuthServerType.LDAP
                             Return .LdapServerInfo.ServerAddress
 
-                        Case DataObjectV62.Device.Common.CEnumDefine.AuthServerType.NdsBind
+                        Case DataObjectV62.Device.Common.CEnumDefine.AuthServerType.Nds
                             Return .NdsInfo.NdsTree
 
                         ' NTLM and NTLMv2 share one NtlmInfo, so both report the same domain
@@ -126,7 +126,7 @@ Namespace GUI
                         Case DataObjectV62.Device.Common.CEnumDefine.AuthServerType.NTLMv2
                             Return .NtlmInfo.NtlmDomain
 
-                        Case DataObjectV62.Device.Common.CEnumDefine.AuthServerType.OpenLdap
+                        Case DataObjectV62.Device.Common.CEnumDefine.AuthServerType.NdsOverTcpIp
                             Return .NdsInfo.NdsTree
 
                         Case Else
@@ -166,7 +166,7 @@ Namespace GUI
                         Case DataObjectV62.Device.Common.CEnumDefine.AuthServerType.LDAP
                             Return myServerType(1)
 
-                        Case DataObjectV62.Device.Common.CEnumDefine.AuthServerType.NdsBind
+                        Case DataObjectV62.Device.Common.CEnumDefine.AuthServerType.Nds
                             Return myServerType(2)
 
                         Case DataObjectV62.Device.Common.CEnumDefine.AuthServerType.NTLM
@@ -175,7 +175,7 @@ Namespace GUI
                         Case DataObjectV62.Device.Common.CEnumDefine.AuthServerType.NTLMv2
                             Return myServerType(4)
 
-                        Case DataObjectV62.Device.Common.CEnumDefine.AuthServerType.OpenLdap
+                        Case DataObjectV62.Device.Common.CEnumDefine.AuthServerType.NdsOverTcpIp
                             Return myServerType(5)
 
                         Case Else

@@ -10,6 +10,7 @@ Namespace GUI.UserComponent
 
         ''' <summary>What the input takes.</summary>
         Public Enum ControlType
+            Input
             Necessary
             Number
             AlphaNum

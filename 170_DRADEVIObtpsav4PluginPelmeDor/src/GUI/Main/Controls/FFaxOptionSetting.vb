@@ -13,7 +13,7 @@ Public Class FFaxOptionSetting
     Private myParameterInfo As CParameterInfo
 
     Private mySendMode As DataObjectV62.Device.Common.CEnumDefine.SendModeType = DataObjectV62.Device.Common.CEnumDefine.SendModeType.Fax
-    Private myDeviceType As DataObjectV62.Device.Common.CEnumDefine.TargetModelType = DataObjectV62.Device.Common.CEnumDefine.TargetModelType.MFP
+    Private myDeviceType As DataObjectV62.Device.Common.CEnumDefine.TargetModelType = DataObjectV62.Device.Common.CEnumDefine.TargetModelType.Monochrome
 
     Public Property SendMode() As DataObjectV62.Device.Common.CEnumDefine.SendModeType
         Get
@@ -67,8 +67,8 @@ Public Class FFaxOptionSetting
             Me.rdoSipFax_Acs.Checked = True
         End If
 
-        ' Any value other than Copier is shown as Mono.
-        If myDeviceType = DataObjectV62.Device.Common.CEnumDefine.TargetModelType.Copier Then
+        ' Any value other than Color is shown as Mono.
+        If myDeviceType = DataObjectV62.Device.Common.CEnumDefine.TargetModelType.Color Then
             Me.rdoDeviceTypeColor_Acs.Checked = True
         Else
             Me.rdoDeviceTypeMono_Acs.Checked = True
@@ -122,10 +122,10 @@ Public Class FFaxOptionSetting
 
         'デバイスタイプ。
         If Me.rdoDeviceTypeColor_Acs.Checked Then
-            ' Colour maps to Copier and Mono maps to MFP.
-            myDeviceType = DataObjectV62.Device.Common.CEnumDefine.TargetModelType.Copier
+            ' Colour maps to Color and Mono maps to Monochrome.
+            myDeviceType = DataObjectV62.Device.Common.CEnumDefine.TargetModelType.Color
         Else
-            myDeviceType = DataObjectV62.Device.Common.CEnumDefine.TargetModelType.MFP
+            myDeviceType = DataObjectV62.Device.Common.CEnumDefine.TargetModelType.Monochrome
         End If
     End Sub
 

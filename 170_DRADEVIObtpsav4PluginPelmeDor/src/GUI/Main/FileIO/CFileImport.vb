@@ -116,13 +116,13 @@ Namespace GUI.Main.FileIO
             importDevice.DeviceDataB01 = importDevice.DeviceDataB02.Copy()
 
 
-            ' Box IDs from the file are not carried over; each LocalBox entry gets a new BoxMode
+            ' Box IDs from the file are not carried over; each Box entry gets a new BoxMode
             ' with an empty ID. SMB user and password are cleared only while PKI mode is running.
             For Each outAbbr As DataObjectV62.Device.Address.CAbbr In importDevice.DeviceData.Address.AbbrCollection
-                If (outAbbr.WhatIsMySendMode = DataObjectV62.Device.Common.CEnumDefine.SendModeType.LocalBox) Then
+                If (outAbbr.WhatIsMySendMode = DataObjectV62.Device.Common.CEnumDefine.SendModeType.Box) Then
                     outAbbr.SendConfiguration.AddressInfo.BoxMode = New DataObjectV62.Device.Address.Parameter.CBoxMode
                     outAbbr.SendConfiguration.AddressInfo.BoxMode.BoxID = ""
-                ElseIf (outAbbr.WhatIsMySendMode = DataObjectV62.Device.Common.CEnumDefine.SendModeType.SmbFolder) Then
+                ElseIf (outAbbr.WhatIsMySendMode = DataObjectV62.Device.Common.CEnumDefine.SendModeType.Smb) Then
                     If _PKIModeRuning = True Then
                         outAbbr.SendConfiguration.AddressInfo.SmbMode.User = String.Empty
                         outAbbr.SendConfiguration.AddressInfo.SmbMode.Password = String.Empty
@@ -132,11 +132,11 @@ Namespace GUI.Main.FileIO
 
             ' Program keys get the same treatment as the address entries above.
             For Each outProgramKey As DataObjectV62.Device.Address.CProgramKey In importDevice.DeviceData.Address.ProgramKeyCollection
-                If (outProgramKey.WhatIsMySendMode = DataObjectV62.Device.Common.CEnumDefine.SendModeType.LocalBox) Then
+                If (outProgramKey.WhatIsMySendMode = DataObjectV62.Device.Common.CEnumDefine.SendModeType.Box) Then
                     outProgramKey.SendConfiguration.AddressInfo.BoxMode = New DataObjectV62.Device.Address.Parameter.CBoxMode
                     outProgramKey.SendConfiguration.AddressInfo.BoxMode.BoxID = ""
 
-                ElseIf (outProgramKey.WhatIsMySendMode = DataObjectV62.Device.Common.CEnumDefine.SendModeType.SmbFolder) Then
+                ElseIf (outProgramKey.WhatIsMySendMode = DataObjectV62.Device.Common.CEnumDefine.SendModeType.Smb) Then
                     If _PKIModeRuning = True Then
                         outProgramKey.SendConfiguration.AddressInfo.SmbMode.User = String.Empty
                         outProgramKey.SendConfiguration.AddressInfo.SmbMode.Password = String.Empty
@@ -277,7 +277,7 @@ Namespace GUI.Main.FileIO
                     End If
                 End If
                 '外部サーバ認証
-                If importDevice.DeviceDataB02.Authentication.AuthSetting.AuthenticateMode = DataObjectV62.Device.UserAuth.CAuthSetting.EAuthMode.ExternalServer _
+                If importDevice.DeviceDataB02.Authentication.AuthSetting.AuthenticateMode = DataObjectV62.Device.UserAuth.CAuthSetting.EAuthMode.Server _
                 OrElse importDevice.DeviceDataB02.Authentication.AuthSetting.AuthMode.IsMiddleServerUse Then
                     result = False
                     bOptionConflict = True

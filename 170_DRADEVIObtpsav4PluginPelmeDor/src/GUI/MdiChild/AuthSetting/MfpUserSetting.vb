@@ -848,7 +848,7 @@ Partial Public Class MfpUserSetting
 #End Region
 
 #Region "Return SelectedObject"
-    Private Property GetObject(ByVal intObjectIndex As Integer) As DataObjectV62.Device.UserAuth.CUserInfo
+    Default Friend Property GetObject(ByVal intObjectIndex As Integer) As DataObjectV62.Device.UserAuth.CUserInfo
         Get
             Return m_DeviceInfo.DeviceData.Authentication.UserCollection(intObjectIndex)
         End Get

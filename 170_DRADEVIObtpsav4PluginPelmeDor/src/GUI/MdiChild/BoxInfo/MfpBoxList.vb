@@ -59,12 +59,12 @@ Public Class MfpBoxList
         ReDim myColumnModes(5)
         ' Sort modes are indexed by column position in the list view. Only the box number compares
         ' numerically, so "10" sorts after "9" rather than before "2".
-        myColumnModes(0) = CListViewComparer.EComparerMode.codString             'ステータス
-        myColumnModes(1) = CListViewComparer.EComparerMode.codNumeric            'ボックス番号
-        myColumnModes(2) = CListViewComparer.EComparerMode.codString             'ボックス属性
-        myColumnModes(3) = CListViewComparer.EComparerMode.codString             'ボックス名称
-        myColumnModes(4) = CListViewComparer.EComparerMode.codString             '作成者
-        myColumnModes(5) = CListViewComparer.EComparerMode.codString             'トラックID
+        myColumnModes(0) = CListViewComparer.EComparerMode.[String]             'ステータス
+        myColumnModes(1) = CListViewComparer.EComparerMode.[Integer]            'ボックス番号
+        myColumnModes(2) = CListViewComparer.EComparerMode.[String]             'ボックス属性
+        myColumnModes(3) = CListViewComparer.EComparerMode.[String]             'ボックス名称
+        myColumnModes(4) = CListViewComparer.EComparerMode.[String]             '作成者
+        myColumnModes(5) = CListViewComparer.EComparerMode.[String]             'トラックID
     End Sub
 
     ''' <summary>

@@ -103,7 +103,7 @@ Public Class MfpCounterInfo
         End With
 
         ' This decides whether the full-colour and two-colour rows are shown, and which labels the
-        ' Total and TotalLarge rows use.
+        ' total and large-size total rows use.
         bIsMonoChrome = m_DeviceInfo.IsMonoMachine
 
         Dim Total1 As String = CResource.GetResource("Message_Counter_TotalCounter", "", "")
@@ -252,15 +252,15 @@ Public Class MfpCounterInfo
                 ' appear once and the later rows of the group leave those columns blank.
                 strTotalFunction = ""
                 strTotalCopy = ""
-                ' On monochrome machines, Total and TotalLarge use the shared keys
+                ' On monochrome machines, the total and large-size total use the shared keys
                 ' Message_Counter_TotalCounter_Total and _TotalLarge. Every other case builds the
-                ' key from the enum member name, so Total on a colour machine looks up
-                ' "Message_Counter_CopyCounter.Total". Renaming an enum member changes the
+                ' key from the enum member name, so BwTotal on a colour machine looks up
+                ' "Message_Counter_CopyCounter.BwTotal". Renaming an enum member changes the
                 ' resource key it needs.
                 If bIsMonoChrome Then
-                    If typevalue = CCopyCounterInfoList.ETotalCopyCounterType.Total OrElse _
-                       typevalue = CCopyCounterInfoList.ETotalCopyCounterType.TotalLarge Then
-                        If typevalue = CCopyCounterInfoList.ETotalCopyCounterType.Total Then
+                    If typevalue = CCopyCounterInfoList.ETotalCopyCounterType.BwTotal OrElse _
+                       typevalue = CCopyCounterInfoList.ETotalCopyCounterType.BwLarge Then
+                        If typevalue = CCopyCounterInfoList.ETotalCopyCounterType.BwTotal Then
                             item.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_Total", "", ""))
                         Else
                             item.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_TotalLarge", "", ""))
@@ -287,9 +287,9 @@ Public Class MfpCounterInfo
                 strTotalFunction = ""
                 StrTotalPrint = ""
                 If bIsMonoChrome Then
-                    If typevalue = CPrintCounterInfoList.ETotalPrintCounterType.Total OrElse _
-                       typevalue = CPrintCounterInfoList.ETotalPrintCounterType.TotalLarge Then
-                        If typevalue = CPrintCounterInfoList.ETotalPrintCounterType.Total Then
+                    If typevalue = CPrintCounterInfoList.ETotalPrintCounterType.BwTotal OrElse _
+                       typevalue = CPrintCounterInfoList.ETotalPrintCounterType.BwLarge Then
+                        If typevalue = CPrintCounterInfoList.ETotalPrintCounterType.BwTotal Then
                             item.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_Total", "", ""))
                         Else
                             item.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_TotalLarge", "", ""))
@@ -315,9 +315,9 @@ Public Class MfpCounterInfo
                 strTotalFunction = ""
                 strTotalScanFax = ""
                 If bIsMonoChrome Then
-                    If typevalue = CScanFaxCounterInfoList.ETotalScanFaxCounterType.Total OrElse _
-                       typevalue = CScanFaxCounterInfoList.ETotalScanFaxCounterType.TotalLarge Then
-                        If typevalue = CScanFaxCounterInfoList.ETotalScanFaxCounterType.Total Then
+                    If typevalue = CScanFaxCounterInfoList.ETotalScanFaxCounterType.DocumentReadTotal OrElse _
+                       typevalue = CScanFaxCounterInfoList.ETotalScanFaxCounterType.DocumentReadLarge Then
+                        If typevalue = CScanFaxCounterInfoList.ETotalScanFaxCounterType.DocumentReadTotal Then
                             item.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_Total", "", ""))
                         Else
                             item.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_TotalLarge", "", ""))
@@ -345,17 +345,17 @@ Public Class MfpCounterInfo
         item = lstCounter.Items.Add(strPaperSheet)
         item.SubItems.Add(blackPaper1)
         item.SubItems.Add(SymbolStr)
-        item.SubItems.Add(BlackCount.GetByType(CPaperSheetInfoList.EPaperSheetType.Total).ToString)
+        item.SubItems.Add(BlackCount.GetByType(CPaperSheetInfoList.EPaperSheetType.PrintPageTotal).ToString)
         ' Monochrome devices get no colour total rows.
         If bIsMonoChrome = False Then
             item = lstCounter.Items.Add("")
             item.SubItems.Add(treePaper1)
             item.SubItems.Add(SymbolStr)
-            item.SubItems.Add(FullColorCounter.GetByType(CPaperSheetInfoList.EPaperSheetType.Total).ToString)
+            item.SubItems.Add(FullColorCounter.GetByType(CPaperSheetInfoList.EPaperSheetType.PrintPageTotal).ToString)
             item = lstCounter.Items.Add("")
             item.SubItems.Add(fourPaper1)
             item.SubItems.Add(SymbolStr)
-            item.SubItems.Add(DoubleCount.GetByType(CPaperSheetInfoList.EPaperSheetType.Total).ToString)
+            item.SubItems.Add(DoubleCount.GetByType(CPaperSheetInfoList.EPaperSheetType.PrintPageTotal).ToString)
         End If
 
 

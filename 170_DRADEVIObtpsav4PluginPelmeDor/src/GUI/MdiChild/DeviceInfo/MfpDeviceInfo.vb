@@ -105,25 +105,25 @@ Public Class MfpDeviceInfo
     ''' <remarks></remarks>
     Private Function getIconIndex(ByVal currentStatus As DRADEVIO.bt.psa.v4.DataObjectV62.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus) As Integer
         ' Returns a position in imgStatus, the StateImageList of lstDeviceStatus. Reordering the
-        ' images in that resource changes which icon each status shows. Unknown, normal,
-        ' NotryOccured and Disable share index 0, NotManaged alone uses 1, and error, warning and
-        ' busy use 2.
+        ' images in that resource changes which icon each status shows. Unknown, ready, caution
+        ' and attention share index 0, not ready (disconnected) alone uses 1, and the two errors
+        ' and fatal use 2.
         Select Case currentStatus
             Case DataObjectV62.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Unknown
                 Return 0
-            Case DataObjectV62.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.PrinterNormal
+            Case DataObjectV62.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Ready
                 Return 0
-            Case DataObjectV62.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.PrinterError
+            Case DataObjectV62.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Error1
                 Return 2
-            Case DataObjectV62.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.PrinterWorning
+            Case DataObjectV62.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Error2
                 Return 2
-            Case DataObjectV62.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.BusyOccured
+            Case DataObjectV62.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Fatal
                 Return 2
-            Case DataObjectV62.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.NotryOccured
+            Case DataObjectV62.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Caution
                 Return 0
-            Case DataObjectV62.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.NotManaged
+            Case DataObjectV62.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.NotReady
                 Return 1
-            Case DataObjectV62.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Disable
+            Case DataObjectV62.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Attention
                 Return 0
             ' Any value not listed here, including one added to the enum later, falls back to
             ' index 0.
@@ -145,19 +145,19 @@ Public Class MfpDeviceInfo
         Select Case currentStatus
             Case DataObjectV62.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Unknown
                 Return 0
-            Case DataObjectV62.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.ScannerNormal
+            Case DataObjectV62.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Ready
                 Return 0
-            Case DataObjectV62.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.ScannerError
+            Case DataObjectV62.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Error1
                 Return 2
-            Case DataObjectV62.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.ScannerWorning
+            Case DataObjectV62.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Error2
                 Return 2
-            Case DataObjectV62.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.BusyOccured
+            Case DataObjectV62.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Fatal
                 Return 2
-            Case DataObjectV62.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.NotryOccured
+            Case DataObjectV62.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Caution
                 Return 0
-            Case DataObjectV62.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.NotManaged
+            Case DataObjectV62.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.NotReady
                 Return 1
-            Case DataObjectV62.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Disable
+            Case DataObjectV62.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Attention
                 Return 0
             Case Else
                 Return 0

@@ -83,35 +83,35 @@ Partial Public Class UCtlIconListAddress
                 Case Else   '変更した場合
                     'なんどもリクエストを送信するので状態であらわしてしまう
                     Select Case .WhatIsMySendMode
-                        Case Device.Common.CEnumDefine.SendModeType.SendMode_Email
+                        Case Device.Common.CEnumDefine.SendModeType.Email
                             imageIndex = IMAGE_INDEX_Email  'Email
-                        Case Device.Common.CEnumDefine.SendModeType.SendMode_Ftp
+                        Case Device.Common.CEnumDefine.SendModeType.Ftp
                             imageIndex = IMAGE_INDEX_Ftp    'Ftp
-                        Case Device.Common.CEnumDefine.SendModeType.SendMode_Smb
+                        Case Device.Common.CEnumDefine.SendModeType.Smb
                             imageIndex = IMAGE_INDEX_Smb    'Smb
-                        Case Device.Common.CEnumDefine.SendModeType.SendMode_Fax
+                        Case Device.Common.CEnumDefine.SendModeType.Fax
                             imageIndex = IMAGE_INDEX_Fax    'Fax
-                        Case Device.Common.CEnumDefine.SendModeType.SendMode_Memory
+                        Case Device.Common.CEnumDefine.SendModeType.Box
                             imageIndex = IMAGE_INDEX_Box    'Box
-                        Case Device.Common.CEnumDefine.SendModeType.SendMode_Ifax
+                        Case Device.Common.CEnumDefine.SendModeType.Ifax
                             imageIndex = IMAGE_INDEX_Ifax   'Ifax
                             'Add start 2013/03/04
-                        Case Device.Common.CEnumDefine.SendModeType.SendMode_WebDav
+                        Case Device.Common.CEnumDefine.SendModeType.WebDav
                             imageIndex = IMAGE_INDEX_AbbrWebDav
                             'Add end 2013/03/04
 
-                        Case Device.Common.CEnumDefine.SendModeType.SendMode_BoxUser
-                            ' BoxUser deliberately shares the empty-entry icon with unknown send
+                        Case Device.Common.CEnumDefine.SendModeType.NotRegistered
+                            ' NotRegistered deliberately shares the empty-entry icon with unknown send
                             ' modes.
                             imageIndex = IMAGE_INDEX_NO_ENTRY
 
                             '--------------------Add Start 
-                        Case Device.Common.CEnumDefine.SendModeType.SendMode_SipFax
+                        Case Device.Common.CEnumDefine.SendModeType.SipFax
                             imageIndex = IMAGE_INDEX_AbbrSipFax
                             '--------------------Add End 
 
                             'Add by 2015/01/06 start
-                        Case Device.Common.CEnumDefine.SendModeType.SendMode_IPAddressFax
+                        Case Device.Common.CEnumDefine.SendModeType.IPAddressFax
                             imageIndex = IMAGE_INDEX_AbbrIPAddressFax
                             'Add by 2015/01/06 end
 
@@ -161,41 +161,41 @@ Partial Public Class UCtlIconListAddress
                     imageIndex = IMAGE_INDEX_DELETE
                 Case Else   '変更した場合
                     Select Case .WhatIsMySendMode
-                        Case Device.Common.CEnumDefine.SendModeType.SendMode_Email
+                        Case Device.Common.CEnumDefine.SendModeType.Email
                             imageIndex = IMAGE_INDEX_Email  'Email
-                        Case Device.Common.CEnumDefine.SendModeType.SendMode_Ftp
+                        Case Device.Common.CEnumDefine.SendModeType.Ftp
                             imageIndex = IMAGE_INDEX_Ftp    'Ftp
-                        Case Device.Common.CEnumDefine.SendModeType.SendMode_Smb
+                        Case Device.Common.CEnumDefine.SendModeType.Smb
                             imageIndex = IMAGE_INDEX_Smb    'Smb
-                        Case Device.Common.CEnumDefine.SendModeType.SendMode_Fax
+                        Case Device.Common.CEnumDefine.SendModeType.Fax
                             imageIndex = IMAGE_INDEX_Fax    'Fax
-                        Case Device.Common.CEnumDefine.SendModeType.SendMode_Memory
+                        Case Device.Common.CEnumDefine.SendModeType.Box
                             imageIndex = IMAGE_INDEX_Box    'Box
-                        Case Device.Common.CEnumDefine.SendModeType.SendMode_Ifax
+                        Case Device.Common.CEnumDefine.SendModeType.Ifax
                             imageIndex = IMAGE_INDEX_Ifax   'Ifax
-                        Case Device.Common.CEnumDefine.SendModeType.SendMode_BoxUser
+                        Case Device.Common.CEnumDefine.SendModeType.NotRegistered
                             imageIndex = IMAGE_INDEX_ProgramNO_ENTRY
-                        Case Device.Common.CEnumDefine.SendModeType.SendMode_ProgramScan    'ProgramScan
-                            ' ProgramScan shows as an empty entry (0), not as
+                        Case Device.Common.CEnumDefine.SendModeType.None    'ProgramScan
+                            ' None shows as an empty entry (0), not as
                             ' IMAGE_INDEX_ProgramScan.
                             imageIndex = 0
 
                             'Chg by 2015/01/06 start
-                        Case Device.Common.CEnumDefine.SendModeType.SendMode_SipFax
+                        Case Device.Common.CEnumDefine.SendModeType.SipFax
                             imageIndex = IMAGE_INDEX_ProgramSipFax
                             'Chg by 2015/01/06 end
 
                             'Add by 2015/01/06 start
-                        Case Device.Common.CEnumDefine.SendModeType.SendMode_IPAddressFax
+                        Case Device.Common.CEnumDefine.SendModeType.IPAddressFax
                             imageIndex = IMAGE_INDEX_ProgramIPAddressFax
                             'Add by 2015/01/06 end
 
-                        Case Device.Common.CEnumDefine.SendModeType.SendMode_Abbr
+                        Case Device.Common.CEnumDefine.SendModeType.Abbr
                             imageIndex = IMAGE_INDEX_ProgramAbbr
-                        Case Device.Common.CEnumDefine.SendModeType.SendMode_GroupAbbr
+                        Case Device.Common.CEnumDefine.SendModeType.GroupAbbr
                             imageIndex = IMAGE_INDEX_ProgramGroup
 
-                        Case Device.Common.CEnumDefine.SendModeType.SendMode_WebDav
+                        Case Device.Common.CEnumDefine.SendModeType.WebDav
                             imageIndex = IMAGE_INDEX_ProgramWebDav
 
 

@@ -12,7 +12,7 @@ Namespace GUI.Setting.Authentication.Track.Template
         Friend lstTemplate As New ListView With {.Name = "lstTemplate", .Left = 12, .Top = 12, .Width = 356, .Height = 200, .View = View.Details, .FullRowSelect = True, .MultiSelect = False, .HideSelection = False}
         Friend WithEvents btnOK_Acs As New Button With {.Name = "btnOK_Acs", .Left = 180, .Top = 222, .Width = 88}
         Friend btnCancel_Acs As New Button With {.Name = "btnCancel_Acs", .Left = 276, .Top = 222, .Width = 88, .DialogResult = DialogResult.Cancel}
-        Private myTemplates As CTrackSettingTemplateCollection
+        Private myTemplates As CTrackSettingTemplateCollectionV50
 
         Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV62.CDevice, ByVal _VisibleCancelButton As Boolean)
             Me.Name = "FList"
@@ -24,15 +24,15 @@ Namespace GUI.Setting.Authentication.Track.Template
             btnCancel_Acs.Visible = _VisibleCancelButton
             CFormUtility.SetControlStyle(Me, ToolTip1)
             lstTemplate.Columns.Add(CResource.GetResource("ListColumn_TemplateName", "", ""), 330)
-            myTemplates = _ParameterInfo.FDeviceView.GetTemplate().TrackTemplateList
-            For Each objTemplate As CTrackSettingTemplate In myTemplates
+            myTemplates = _ParameterInfo.FDeviceView.GetTemplate().TrackTemplateListV50
+            For Each objTemplate As CTrackSettingTemplateV50 In myTemplates
                 lstTemplate.Items.Add(objTemplate.TemplateName)
             Next
             If lstTemplate.Items.Count > 0 Then lstTemplate.Items(Math.Max(0, myTemplates.DefaultIndex)).Selected = True
         End Sub
 
         ''' <summary>The template selected when OK was pressed.</summary>
-        Public ReadOnly Property SelectedTemplate() As CTrackSettingTemplate
+        Public ReadOnly Property SelectedTemplateV50() As CTrackSettingTemplateV50
             Get
                 Return myTemplates(lstTemplate.SelectedIndices(0))
             End Get

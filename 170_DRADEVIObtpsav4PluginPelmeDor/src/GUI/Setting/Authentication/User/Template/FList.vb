@@ -3,7 +3,7 @@ Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Library
 
 Namespace GUI.Setting.Authentication.User.Template
     ''' <summary>
-    ''' The list of the program's user templates; OK returns the selected one.
+    ''' The list of the program's user templates (their V5.0 form); OK returns the selected one.
     ''' </summary>
     Public Class FList
         Inherits Form
@@ -12,7 +12,7 @@ Namespace GUI.Setting.Authentication.User.Template
         Friend lstTemplate As New ListView With {.Name = "lstTemplate", .Left = 12, .Top = 12, .Width = 356, .Height = 200, .View = View.Details, .FullRowSelect = True, .MultiSelect = False, .HideSelection = False}
         Friend WithEvents btnOK_Acs As New Button With {.Name = "btnOK_Acs", .Left = 180, .Top = 222, .Width = 88}
         Friend btnCancel_Acs As New Button With {.Name = "btnCancel_Acs", .Left = 276, .Top = 222, .Width = 88, .DialogResult = DialogResult.Cancel}
-        Private myTemplates As CUserSettingTemplateCollection
+        Private myTemplates As CUserSettingTemplateCollectionV50
 
         Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV62.CDevice, ByVal _VisibleCancelButton As Boolean)
             Me.Name = "FList"
@@ -24,15 +24,15 @@ Namespace GUI.Setting.Authentication.User.Template
             btnCancel_Acs.Visible = _VisibleCancelButton
             CFormUtility.SetControlStyle(Me, ToolTip1)
             lstTemplate.Columns.Add(CResource.GetResource("ListColumn_TemplateName", "", ""), 330)
-            myTemplates = _ParameterInfo.FDeviceView.GetTemplate().UserTemplateList
-            For Each objTemplate As CUserSettingTemplate In myTemplates
+            myTemplates = _ParameterInfo.FDeviceView.GetTemplate().UserTemplateListV50
+            For Each objTemplate As CUserSettingTemplateV50 In myTemplates
                 lstTemplate.Items.Add(objTemplate.TemplateName)
             Next
             If lstTemplate.Items.Count > 0 Then lstTemplate.Items(Math.Max(0, myTemplates.DefaultIndex)).Selected = True
         End Sub
 
         ''' <summary>The template selected when OK was pressed.</summary>
-        Public ReadOnly Property SelectedTemplate() As CUserSettingTemplate
+        Public ReadOnly Property SelectedTemplateV50() As CUserSettingTemplateV50
             Get
                 Return myTemplates(lstTemplate.SelectedIndices(0))
             End Get
