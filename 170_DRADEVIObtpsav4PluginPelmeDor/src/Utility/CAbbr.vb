@@ -376,7 +376,7 @@ Namespace Utility
                         objFromData(intLoop1).AbbrNo = objToData(intLoop2).AbbrNo
 
                         'DataObjectV20 -> DataObjectV62 変換 
-                        objToData(intLoop2) = DataConvertV62.UnityToUnity.V20toV62.Address.CAbbr.ConvertItem(objFromData(intLoop1))
+                        objToData(intLoop2) = DataConvertV62.UnityToUnity.V20toV62.Address.CAbbr.ConvertItem(objFromData(intLoop1), Nothing)
 
                         ' Boolean.TrueString is a non-empty string, so for Box entries the Box ID
                         ' check in Validator always runs here. Now.ToString makes the S/MIME
@@ -625,7 +625,7 @@ Namespace Utility
                 Return DialogResult.OK
             End If
 
-            ' 変更前後が同じSendModeGroupであれば処理を行わない
+            ' 変更前後が同じSendGroupであれば処理を行わない
             If objEditSendGroupType = objOriginalSendGroupType Then
                 Return DialogResult.OK
             End If
@@ -644,8 +644,8 @@ Namespace Utility
 
                 With objGroupAbbr
                     If .IsEntry = True Or .IsError = True Then
-                        ' SendModeGroupBox以外が対象
-                        If objEditSendGroupType <> v40Device.Device.Common.CEnumDefine.SendGroupType.SendModeGroupBox AndAlso _
+                        ' DoNotCare以外が対象
+                        If objEditSendGroupType <> v40Device.Device.Common.CEnumDefine.SendGroupType.DoNotCare AndAlso _
                          .WhatIsMySendGroup() <> objEditSendGroupType Then
                             intAbbrNoIndex = -1
 
@@ -685,10 +685,10 @@ Namespace Utility
             For Each objProgramKey In objProgramKeyCollection
                 With objProgramKey
                     If .IsEntry = True Or .IsError = True Then
-                        ' SendModeGroupBox以外が対象
-                        If objEditSendGroupType <> v40Device.Device.Common.CEnumDefine.SendGroupType.SendModeGroupBox AndAlso _
+                        ' DoNotCare以外が対象
+                        If objEditSendGroupType <> v40Device.Device.Common.CEnumDefine.SendGroupType.DoNotCare AndAlso _
                             .WhatIsMySendGroup() <> objEditSendGroupType AndAlso _
-                            .WhatIsMySendMode() = v40Device.Device.Common.CEnumDefine.SendModeType.Speed AndAlso _
+                            .WhatIsMySendMode() = v40Device.Device.Common.CEnumDefine.SendModeType.Abbr AndAlso _
                             CType(.SendConfiguration.AddressInfo.AbbrNo, Integer) = CType(objEditAbbr.AbbrNo, Integer) Then
                             CProgramKey.DeleteProgramKey(objProgramKey)
                         End If
@@ -710,32 +710,32 @@ Namespace Utility
         ''' <remarks></remarks>
         Private Shared Function GetSendGroupType(ByVal strSendMode As String) As v40Device.Device.Common.CEnumDefine.SendGroupType
             ' Email, Box, Ifax, Abbr, GroupAbbr, UniversalSend, None and an empty mode all map to
-            ' SendModeGroupBox. SipFax, IPAddressFax and any unlisted mode reach no Return, so
+            ' DoNotCare. SipFax, IPAddressFax and any unlisted mode reach no Return, so
             ' they yield the enum's default value.
             Select Case strSendMode
                 Case "Email"
-                    Return v40Device.Device.Common.CEnumDefine.SendGroupType.SendModeGroupBox
+                    Return v40Device.Device.Common.CEnumDefine.SendGroupType.DoNotCare
                 Case "Ftp"
-                    Return v40Device.Device.Common.CEnumDefine.SendGroupType.SendModeGroupScan
+                    Return v40Device.Device.Common.CEnumDefine.SendGroupType.Scan
                 Case "Smb"
-                    Return v40Device.Device.Common.CEnumDefine.SendGroupType.SendModeGroupScan
+                    Return v40Device.Device.Common.CEnumDefine.SendGroupType.Scan
                 Case "Fax"
-                    Return v40Device.Device.Common.CEnumDefine.SendGroupType.SendModeGroupFax
+                    Return v40Device.Device.Common.CEnumDefine.SendGroupType.Fax
                 Case "Box"
-                    Return v40Device.Device.Common.CEnumDefine.SendGroupType.SendModeGroupBox
+                    Return v40Device.Device.Common.CEnumDefine.SendGroupType.DoNotCare
                 Case "Ifax"
-                    Return v40Device.Device.Common.CEnumDefine.SendGroupType.SendModeGroupBox
+                    Return v40Device.Device.Common.CEnumDefine.SendGroupType.DoNotCare
                 Case "Abbr"
-                    Return v40Device.Device.Common.CEnumDefine.SendGroupType.SendModeGroupBox
+                    Return v40Device.Device.Common.CEnumDefine.SendGroupType.DoNotCare
                 Case "GroupAbbr"
-                    Return v40Device.Device.Common.CEnumDefine.SendGroupType.SendModeGroupBox
+                    Return v40Device.Device.Common.CEnumDefine.SendGroupType.DoNotCare
                 Case "UniversalSend"
-                    Return v40Device.Device.Common.CEnumDefine.SendGroupType.SendModeGroupBox
+                    Return v40Device.Device.Common.CEnumDefine.SendGroupType.DoNotCare
                 Case "None"
-                    Return v40Device.Device.Common.CEnumDefine.SendGroupType.SendModeGroupBox
+                    Return v40Device.Device.Common.CEnumDefine.SendGroupType.DoNotCare
 
                 Case ""
-                    Return v40Device.Device.Common.CEnumDefine.SendGroupType.SendModeGroupBox
+                    Return v40Device.Device.Common.CEnumDefine.SendGroupType.DoNotCare
 
                 Case "SipFax"
 
@@ -785,7 +785,7 @@ Namespace Utility
             Dim intLoop As Integer
 
             For intLoop = 0 To objFromData.Count - 1
-                objToData.Add(DataConvertV62.UnityToUnity.V20toV62.Address.CAbbr.ConvertItem(objFromData(intLoop)))
+                objToData.Add(DataConvertV62.UnityToUnity.V20toV62.Address.CAbbr.ConvertItem(objFromData(intLoop), Nothing))
             Next
         End Sub
 

@@ -78,7 +78,7 @@ Public Class CProgramKey
         If blnDoSendTypeNoneCheck = True Then
             ' Runs only when the SendType None check is requested. It returns at once, so box and
             ' S/MIME checks are skipped for this key.
-            If objProgramKey.WhatIsMyTargetModel() = TargetModelType.Mosel AndAlso objProgramKey.IsEnableScanSetting = False Then
+            If objProgramKey.WhatIsMyTargetModel() = TargetModelType.Color AndAlso objProgramKey.IsEnableScanSetting = False Then
                 Define.Validater.ErrorItem_ABBR = Define.Constant.Fixed.ABBR.SendConfiguration_AddressInfo_SendMode
                 Define.Validater.ErrorStatus = Define.Constant.Fixed.ERR_STATUS.FormatPattern
                 strErrorResource = "Error_ModelTypeColor"
@@ -415,9 +415,9 @@ Public Class CProgramKey
                             ' For these two modes, a target model other than Mosel or Gemini gets
                             ' no entry, so the list is empty.
                             Select Case objProgramKey.WhatIsMyTargetModel
-                                Case TargetModelType.Mosel
+                                Case TargetModelType.Color
                                     .Add(New CComboBoxListItem("Pdf", GetResource("ScanFaxType_Pdf", "", "")))
-                                Case TargetModelType.Gemini
+                                Case TargetModelType.Monochrome
                                     .Add(New CComboBoxListItem("Tiff", GetResource("FaxIfaxType_Tiff", "", "")))
                             End Select
                         Case SendModeType.IFax
@@ -1145,8 +1145,8 @@ Public Class CProgramKey
             .Add(New CComboBoxListItem("MixedDiffWidth", GetResource("SpacialOrigin_MixedDiffWidth", "", "")))
             .Add(New CComboBoxListItem("ZFold", GetResource("SpacialOrigin_Zfold", "", "")))
             If (objProgramKey.WhatIsMySendMode = SendModeType.Smb) Then
-                If myModelType <> DataObjectV62.CDevice.DeviceModelType.Gemini AndAlso _
-                                            myModelType <> DataObjectV62.CDevice.DeviceModelType.PageWide Then
+                If myModelType <> DataObjectV62.CDevice.DeviceModelType.S0_Solution_With_No_Hdd AndAlso _
+                                            myModelType <> DataObjectV62.CDevice.DeviceModelType.P0_Performance_With_No_Hdd Then
                     .Add(New CComboBoxListItem("LongOrigin", GetResource("SpacialOrigin_LongOrigin", "", "")))
                 End If
             Else
@@ -1179,7 +1179,7 @@ Public Class CProgramKey
             If myFileFormat.Equals("CompactPdf") Then
                 ' Or evaluates both comparisons; neither has side effects, so the result is the
                 ' same as OrElse.
-                IsEnablePageMergeEmailSwitch = (myModelType = DataObjectV62.CDevice.DeviceModelType.PageWide Or myModelType = DataObjectV62.CDevice.DeviceModelType.Gemini)
+                IsEnablePageMergeEmailSwitch = (myModelType = DataObjectV62.CDevice.DeviceModelType.P0_Performance_With_No_Hdd Or myModelType = DataObjectV62.CDevice.DeviceModelType.S0_Solution_With_No_Hdd)
                 IsFileTypeNoLicenceCompact = myDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SupportFunction.AppOption.IsFileTypeNoLicence
                 ' Not binds tighter than And, so this reads (Not IsEnablePageMergeEmailSwitch) And
                 ' IsFileTypeNoLicenceCompact. 400 and 600 dpi are offered for CompactPdf only when
@@ -1224,7 +1224,7 @@ Public Class CProgramKey
             .Add(New CComboBoxListItem("Dpi200x200", GetResource("ScanType_Dpi_200_200_Mosel", "", "")))
             .Add(New CComboBoxListItem("Dpi300x300", GetResource("ScanType_Dpi_300_300_Mosel", "", "")))
             If myFileFormat.Equals("CompactPdf") Then
-                IsEnablePageMergeEmailSwitch = (myModelType = DataObjectV62.CDevice.DeviceModelType.PageWide Or myModelType = DataObjectV62.CDevice.DeviceModelType.Gemini)
+                IsEnablePageMergeEmailSwitch = (myModelType = DataObjectV62.CDevice.DeviceModelType.P0_Performance_With_No_Hdd Or myModelType = DataObjectV62.CDevice.DeviceModelType.S0_Solution_With_No_Hdd)
                 IsFileTypeNoLicenceCompact = myDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SupportFunction.AppOption.IsFileTypeNoLicence
                 If Not IsEnablePageMergeEmailSwitch And IsFileTypeNoLicenceCompact Then
                     .Add(New CComboBoxListItem("Dpi400x400", GetResource("ScanType_Dpi_400_400_Mosel", "", "")))
@@ -1335,16 +1335,16 @@ Public Class CProgramKey
             'Tiffは必須
             .Add(New CComboBoxListItem("Tiff", GetResource("FaxIfaxType_Tiff", "", "")))
             'Xpsは PageWide,Gemini以外 かつ ライセンス設定がある場合に表示
-            If myModelType <> DataObjectV62.CDevice.DeviceModelType.PageWide And _
-               myModelType <> DataObjectV62.CDevice.DeviceModelType.Gemini And _
+            If myModelType <> DataObjectV62.CDevice.DeviceModelType.P0_Performance_With_No_Hdd And _
+               myModelType <> DataObjectV62.CDevice.DeviceModelType.S0_Solution_With_No_Hdd And _
                myDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SupportFunction.AppOption.IsFileTypeNoLicence Then
                 .Add(New CComboBoxListItem("Xps", GetResource("ScanFaxType_Xps", "", "")))
             End If
 
             'compactXPS
             If isCompactXPS = True AndAlso _
-               (myModelType <> DataObjectV62.CDevice.DeviceModelType.PageWide And _
-                myModelType <> DataObjectV62.CDevice.DeviceModelType.Gemini And _
+               (myModelType <> DataObjectV62.CDevice.DeviceModelType.P0_Performance_With_No_Hdd And _
+                myModelType <> DataObjectV62.CDevice.DeviceModelType.S0_Solution_With_No_Hdd And _
                 myDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SupportFunction.AppOption.IsFileTypeNoLicence) Then
                 .Add(New CComboBoxListItem("CompactXps", GetResource("ScanFaxType_Compact_Xps", "", "")))
             End If
@@ -1352,7 +1352,7 @@ Public Class CProgramKey
             'OfficeOpenXml
             .Add(New CComboBoxListItem("OfficeOpenXml", GetResource("ScanFaxType_OfficeOpenXml", "", "")))
             If IsHighiyEfficient = True Then
-                If myModelType = DataObjectV62.CDevice.DeviceModelType.Mosel Then
+                If myModelType = DataObjectV62.CDevice.DeviceModelType.P1_Performance_With_Hdd Then
                     .Add(New CComboBoxListItem("Docx", GetResource("ScanFaxType_Docx", "", "")))
                     .Add(New CComboBoxListItem("Xlsx", GetResource("ScanFaxType_Xlsx", "", "")))
                 End If
@@ -1377,8 +1377,8 @@ Public Class CProgramKey
             .Add(New CComboBoxListItem("Jpeg", GetResource("ScanType_Jpeg", "", "")))
             .Add(New CComboBoxListItem("Tiff", GetResource("FaxIfaxType_Tiff", "", "")))
 
-            If myModelType <> DataObjectV62.CDevice.DeviceModelType.PageWide And _
-               myModelType <> DataObjectV62.CDevice.DeviceModelType.Gemini And _
+            If myModelType <> DataObjectV62.CDevice.DeviceModelType.P0_Performance_With_No_Hdd And _
+               myModelType <> DataObjectV62.CDevice.DeviceModelType.S0_Solution_With_No_Hdd And _
                myDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SupportFunction.AppOption.IsFileTypeNoLicence Then
                 .Add(New CComboBoxListItem("Xps", GetResource("ScanFaxType_Xps", "", "")))
             End If
@@ -1386,8 +1386,8 @@ Public Class CProgramKey
 
             'compactXPS
             If isCompactXPS = True AndAlso _
-               (myModelType <> DataObjectV62.CDevice.DeviceModelType.PageWide And _
-                myModelType <> DataObjectV62.CDevice.DeviceModelType.Gemini And _
+               (myModelType <> DataObjectV62.CDevice.DeviceModelType.P0_Performance_With_No_Hdd And _
+                myModelType <> DataObjectV62.CDevice.DeviceModelType.S0_Solution_With_No_Hdd And _
                 myDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SupportFunction.AppOption.IsFileTypeNoLicence) Then
                 .Add(New CComboBoxListItem("CompactXps", GetResource("ScanFaxType_Compact_Xps", "", "")))
             End If
@@ -1395,7 +1395,7 @@ Public Class CProgramKey
             'OfficeOpenXml
             .Add(New CComboBoxListItem("OfficeOpenXml", GetResource("ScanFaxType_OfficeOpenXml", "", "")))
             If IsHighiyEfficient = True Then
-                If myModelType = DataObjectV62.CDevice.DeviceModelType.Mosel Then
+                If myModelType = DataObjectV62.CDevice.DeviceModelType.P1_Performance_With_Hdd Then
                     .Add(New CComboBoxListItem("Docx", GetResource("ScanFaxType_Docx", "", "")))
                     .Add(New CComboBoxListItem("Xlsx", GetResource("ScanFaxType_Xlsx", "", "")))
                 End If
@@ -1453,19 +1453,19 @@ Public Class CProgramKey
             .Add(New CComboBoxListItem("16K_3", GetResource("SizeCode_16K_3", "", "")))
             ' NoneType and any unlisted type add no Fls size.
             Select Case objDeviceInfo.WhatIsMyFoolsCap()
-                Case FoolsCapType.Type1
+                Case FoolsCapType.Fls1
                     .Add(New CComboBoxListItem("Fls1", GetResource("SizeCode_Fls1", "", "")))
-                Case FoolsCapType.Type2
+                Case FoolsCapType.Fls2
                     .Add(New CComboBoxListItem("Fls2", GetResource("SizeCode_Fls2", "", "")))
-                Case FoolsCapType.Type3
+                Case FoolsCapType.Fls3
                     .Add(New CComboBoxListItem("Fls3", GetResource("SizeCode_Fls3", "", "")))
-                Case FoolsCapType.Type4
+                Case FoolsCapType.Fls4
                     .Add(New CComboBoxListItem("Fls4", GetResource("SizeCode_Fls4", "", "")))
-                Case FoolsCapType.Type5
+                Case FoolsCapType.Fls5
                     .Add(New CComboBoxListItem("Fls5", GetResource("SizeCode_Fls5", "", "")))
-                Case FoolsCapType.Type6
+                Case FoolsCapType.Fls6
                     .Add(New CComboBoxListItem("Fls6", GetResource("SizeCode_Fls6", "", "")))
-                Case FoolsCapType.NoneType
+                Case FoolsCapType.None
                     'nothing
             End Select
             Select Case objDeviceInfo.WhatIsMyMarketArea()
@@ -1672,7 +1672,7 @@ Public Class CProgramKey
             Select Case objProgramKey.WhatIsMySendMode()
                 Case SendModeType.SipFax, SendModeType.IPAddressFax
                     Select Case objProgramKey.WhatIsMyTargetModel
-                        Case TargetModelType.Mosel
+                        Case TargetModelType.Color
                             .ScanConfiguration.FileFormat = "Pdf"
                         Case Else
                             .ScanConfiguration.FileFormat = "Pdf"

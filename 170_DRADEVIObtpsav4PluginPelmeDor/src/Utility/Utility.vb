@@ -287,7 +287,7 @@ Namespace Utility
                     If (.IsEntry Or .IsError) Then
                         If .WhatIsMySendGroup() <> objEditGroupAbbr.WhatIsMySendGroup() Then
                             ' Group numbers are compared as integers, so "07" and "7" match.
-                            If (.WhatIsMySendMode() = DataObjectV62.Device.Common.CEnumDefine.SendModeType.Group) AndAlso _
+                            If (.WhatIsMySendMode() = DataObjectV62.Device.Common.CEnumDefine.SendModeType.GroupAbbr) AndAlso _
                                (CType(.SendConfiguration.AddressInfo.GroupAbbrNo, Integer) = CType(objEditGroupAbbr.GroupAbbrNo, Integer)) Then
                                 CProgramKey.DeleteProgramKey(objProgramKey)
                             End If

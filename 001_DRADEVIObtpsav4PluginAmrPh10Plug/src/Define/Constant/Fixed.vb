@@ -209,6 +209,8 @@ Namespace Define.Constant
             AuthMode_ServerSetting_FunctionLimit_EnableScanToUsb ' #2524 Ver.22.02
             '#3111　Ver.32 E N D
             TrackMode_TrackType 'Ver.33 #2876
+            ' The print easy authentication, which plug-in 170 (compiling this file) checks against the security mode.
+            AuthMode_PrintEasyAuthenticationEnable
         End Enum
 
         ''' <summary>
