@@ -236,6 +236,27 @@ Namespace GUI.Main.AuthRestore
 
         End Function
 
+        ''' <summary>
+        ''' Lists what the restore writes: the auth mode, and the count of users and of tracks where
+        ''' the mode uses them.
+        ''' </summary>
+        Private Sub setListView()
+            Dim objAuthentication As DataObjectV62.Device.CAuthentication = Me.m_AuthRestoreSetting.Device.DeviceData.Authentication
+            Dim intMax, intEntry, intEmpty, intError As Integer
+
+            Me.lstRestoreData.Columns.Add("", 220)
+            Me.lstRestoreData.Columns.Add("", 320)
+            Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("ListColumn_AuthModeSetting", "", ""), Me.GetAuthModeDisplayExpression_MideVan(objAuthentication.AuthSetting)}))
+            If Me.IsAuthSettingNone(objAuthentication.AuthSetting) Then Return
+            If Me.DoUserSetting(objAuthentication.AuthSetting) Then
+                Utility.CUser.DataCount(objAuthentication, intMax, intEntry, intEmpty, intError)
+                Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("GUI.Main.AuthRestore.UserCount", "", ""), intEntry.ToString()}))
+            End If
+            If Me.DoTrackSetting(objAuthentication.AuthSetting) Then
+                Utility.CTrack.DataCount(objAuthentication, intMax, intEntry, intEmpty, intError)
+                Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("GUI.Main.AuthRestore.TrackCount", "", ""), intEntry.ToString()}))
+            End If
+        End Sub
 
     End Class
 End Namespace

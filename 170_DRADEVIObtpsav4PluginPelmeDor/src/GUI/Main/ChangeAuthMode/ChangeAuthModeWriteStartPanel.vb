@@ -144,7 +144,7 @@ Namespace GUI.Main.ChangeAuthMode
             ' maximum of 300 becomes "300". This runs before the block below, and that block
             ' overwrites the value for DeviceAndMidSvc without checking it again.
             If Int32.TryParse(m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AssignedAuthUser, retUserCount) = True Then
-                retAllocCount = CUser.GetMaxCount(m_WizardSetting.Device.DeviceData.Authentication)
+                retAllocCount = Utility.CUser.GetMaxCount(m_WizardSetting.Device.DeviceData.Authentication)
                 If retUserCount > retAllocCount Then
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AssignedAuthUser = retAllocCount.ToString
                 End If
