@@ -1,7 +1,6 @@
 Imports DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth
 Imports DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Library
-Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Utility
 Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AuthSetting
 Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AddressSetting
 Imports DRADEVIO.bt.psa.v4.DataObjectV62.Device.AdminSetting.Permanent
@@ -9,11 +8,11 @@ Namespace GUI
 Partial Public Class CParameterInfo
 
     ''' <summary>
-    ''' Several MideVan modes share one display text. For example, ProgramKeySetting shows the
-    ''' UserAuth text and TitleSetting shows the UserAuthAndTrack text. TextSetting and unknown
-    ''' modes show an empty string.
+    ''' Several MideVan modes share one display text. For example, UserAuthAndExtServer shows the
+    ''' UserAuth text and UserAuthAndTrackAndExtServer shows the UserAuthAndTrack text.
+    ''' MiddleServer and unknown modes show an empty string.
     ''' </summary>
-    Public Function GetAuthModeDisplayExpression_MideVan(ByVal objAuthSetting As DataObjectV62.Device.UserAuth.CAuthSetting) As String
+    Public Function GetAuthModeDisplayExpression_MideVan(ByVal objAuthSetting As CAuthSetting) As String
         Select Case objAuthSetting.SimpleAuthenticateMode_MideVan
             Case CAuthSetting.EAuthModeSimple_MideVan.None
                 Return CResource.GetResource("AuthModeSimple_None", "", "")
@@ -22,16 +21,16 @@ Partial Public Class CParameterInfo
             Case CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                 Return CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
             Case CAuthSetting.EAuthModeSimple_MideVan.UserAuth, _
-                 CAuthSetting.EAuthModeSimple_MideVan.AccountTrackReadOnlyDepartmentCode, _
-                 CAuthSetting.EAuthModeSimple_MideVan.AccountInformationReadOnlyDepartmentCode, _
-                 CAuthSetting.EAuthModeSimple_MideVan.ProgramKeySetting
+                 CAuthSetting.EAuthModeSimple_MideVan.Server, _
+                 CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer, _
+                 CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                 Return CResource.GetResource("AuthModeSimple_UserAuth", "", "")
             Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, _
-                 CAuthSetting.EAuthModeSimple_MideVan.AccountTrackAndDepartmentCode, _
-                 CAuthSetting.EAuthModeSimple_MideVan.AccountInformationAndDepartmentCode, _
-                 CAuthSetting.EAuthModeSimple_MideVan.TitleSetting
+                 CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer, _
+                 CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer, _
+                 CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                 Return CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-            Case CAuthSetting.EAuthModeSimple_MideVan.TextSetting
+            Case CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                 Return ""
             Case Else
                 Return ""
@@ -77,7 +76,7 @@ Partial Public Class CParameterInfo
     ''' <param name="objAuthSetting">認証設定</param>
     ''' <returns>ユーザー設定有りならtrue</returns>
     ''' <remarks></remarks>
-    Public Function DoUserSetting(ByVal objAuthSetting As DataObjectV62.Device.UserAuth.CAuthSetting) As Boolean
+    Public Function DoUserSetting(ByVal objAuthSetting As CAuthSetting) As Boolean
 
         ' Only UserAuth and UserAuthAndTrack have user settings. Every other value, including ones
         ' not listed, returns False.
@@ -96,7 +95,7 @@ Partial Public Class CParameterInfo
                 Return True
             Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True
-            Case CAuthSetting.EAuthModeSimple.AccountTrackReadOnlyDepartmentCode
+            Case CAuthSetting.EAuthModeSimple.MiddleServer
                 Return False
         End Select
         Return False
@@ -109,10 +108,10 @@ Partial Public Class CParameterInfo
     ''' <param name="objAuthSetting">認証設定</param>
     ''' <returns>ユーザー設定有りならtrue</returns>
     ''' <remarks></remarks>
-    Public Function DoUserSetting_MideVan(ByVal objAuthSetting As DataObjectV62.Device.UserAuth.CAuthSetting) As Boolean
+    Public Function DoUserSetting_MideVan(ByVal objAuthSetting As CAuthSetting) As Boolean
 
-        ' In the MideVan set, user settings also apply to all department code, program key and title
-        ' modes. TextSetting and unlisted modes such as ExtServerAuth return False.
+        ' In the MideVan set, user settings also apply to the server and external-server modes and
+        ' modes. MiddleServer and unlisted modes such as ErrorMode return False.
         Select Case objAuthSetting.SimpleAuthenticateMode_MideVan
             Case CAuthSetting.EAuthModeSimple_MideVan.None
                 'なし
@@ -128,19 +127,19 @@ Partial Public Class CParameterInfo
             Case CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                 'パスワードトラック認証
                 Return False
-            Case CAuthSetting.EAuthModeSimple_MideVan.AccountTrackReadOnlyDepartmentCode
+            Case CAuthSetting.EAuthModeSimple_MideVan.Server
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.AccountTrackAndDepartmentCode
+            Case CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.AccountInformationReadOnlyDepartmentCode
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.AccountInformationAndDepartmentCode
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.ProgramKeySetting
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.TitleSetting
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.TextSetting
+            Case CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                 Return False
         End Select
         Return False
@@ -153,17 +152,17 @@ Partial Public Class CParameterInfo
     ''' <param name="objAuthSetting">認証設定</param>
     ''' <returns>サーバーの場合true</returns>
     ''' <remarks></remarks>
-    Public Function IsServerSetting(ByVal objAuthSetting As DataObjectV62.Device.UserAuth.CAuthSetting) As Boolean
+    Public Function IsServerSetting(ByVal objAuthSetting As CAuthSetting) As Boolean
 
-        ' UserAuth and the account track department code modes count as server settings, as well
-        ' as the three server modes.
+        ' The server modes with and without tracks count as server settings, as well as the
+        ' three server modes.
         Select Case objAuthSetting.AuthenticateMode
             Case CAuthSetting.EAuthMode.Server, _
-                 CAuthSetting.EAuthMode.MiddleAndServer, _
-                 CAuthSetting.EAuthMode.DeviceAndExtServer
+                 CAuthSetting.EAuthMode.MiddleServer, _
+                 CAuthSetting.EAuthMode.DeviceServer
                 Return True
-            Case CAuthSetting.EAuthMode.UserAuth, CAuthSetting.EAuthMode.AccountTrackReadOnlyDepartmentCode _
-                 , CAuthSetting.EAuthMode.AccountTrackAndDepartmentCode
+            Case CAuthSetting.EAuthMode.ServerTrack, CAuthSetting.EAuthMode.ServerTrackWith _
+                 , CAuthSetting.EAuthMode.DeviceServerTrack
                 Return True
             Case Else
                 Return False
@@ -178,17 +177,17 @@ Partial Public Class CParameterInfo
     ''' <param name="objAuthDeviceSetting">認証装置設定</param>
     ''' <returns>LDAPサーバー設定の場合true</returns>
     ''' <remarks></remarks>
-    Public Function DoAuthLdapServerSetting(ByVal objAuthSetting As DataObjectV62.Device.UserAuth.CAuthSetting _
+    Public Function DoAuthLdapServerSetting(ByVal objAuthSetting As CAuthSetting _
                                                 , ByVal objAuthDeviceSetting As CAuthDeviceSetting) As Boolean
         ' An LDAP server setting needs both a server-type mode and the device auth method
         ' "CardAuth". A matching mode alone returns False.
         Select Case objAuthSetting.AuthenticateMode
             Case CAuthSetting.EAuthMode.Server, _
-                 CAuthSetting.EAuthMode.MiddleAndServer, _
-                 CAuthSetting.EAuthMode.DeviceAndExtServer, _
-                 CAuthSetting.EAuthMode.AccountTrackReadOnlyDepartmentCode _
-                 , CAuthSetting.EAuthMode.AccountTrackAndDepartmentCode, _
-                 CAuthSetting.EAuthMode.TextSetting
+                 CAuthSetting.EAuthMode.MiddleServer, _
+                 CAuthSetting.EAuthMode.DeviceServer, _
+                 CAuthSetting.EAuthMode.ServerTrackWith _
+                 , CAuthSetting.EAuthMode.DeviceServerTrack, _
+                 CAuthSetting.EAuthMode.DeviceServerTrackWith
 
                 ' The device auth method is compared as an exact, case-sensitive string.
                 If objAuthDeviceSetting.DeviceAuthMethod = "CardAuth" Then
@@ -209,17 +208,17 @@ Partial Public Class CParameterInfo
     ''' <param name="objAuthSetting">認証設定</param>
     ''' <returns>応援印刷の場合true</returns>
     ''' <remarks></remarks>
-    Public Function DoPrintEasyAuthentication(ByVal objAuthSetting As DataObjectV62.Device.UserAuth.CAuthSetting) As Boolean
+    Public Function DoPrintEasyAuthentication(ByVal objAuthSetting As CAuthSetting) As Boolean
 
         ' This uses the same set of modes as the LDAP check, but it depends on the print easy
         ' authentication flag instead of the card method.
         Select Case objAuthSetting.AuthenticateMode
             Case CAuthSetting.EAuthMode.Server, _
-                 CAuthSetting.EAuthMode.MiddleAndServer, _
-                 CAuthSetting.EAuthMode.DeviceAndExtServer, _
-                 CAuthSetting.EAuthMode.AccountTrackReadOnlyDepartmentCode _
-                 , CAuthSetting.EAuthMode.AccountTrackAndDepartmentCode, _
-                 CAuthSetting.EAuthMode.TextSetting
+                 CAuthSetting.EAuthMode.MiddleServer, _
+                 CAuthSetting.EAuthMode.DeviceServer, _
+                 CAuthSetting.EAuthMode.ServerTrackWith _
+                 , CAuthSetting.EAuthMode.DeviceServerTrack, _
+                 CAuthSetting.EAuthMode.DeviceServerTrackWith
                 If objAuthSetting.PrintEasyAuthentication.IsEnable Then
                     Return True
 
@@ -238,9 +237,9 @@ Partial Public Class CParameterInfo
     ''' <param name="objAuthSetting">認証設定</param>
     ''' <returns>トラック設定を行う場合true、しない場合false</returns>
     ''' <remarks></remarks>
-    Public Function DoTrackSetting(ByVal objAuthSetting As DataObjectV62.Device.UserAuth.CAuthSetting) As Boolean
+    Public Function DoTrackSetting(ByVal objAuthSetting As CAuthSetting) As Boolean
 
-        ' UserAuth alone has no track settings. AccountTrackReadOnlyDepartmentCode and unlisted
+        ' UserAuth alone has no track settings. MiddleServer and unlisted
         ' values also return False.
         Select Case objAuthSetting.SimpleAuthenticateMode
             Case CAuthSetting.EAuthModeSimple.None
@@ -257,7 +256,7 @@ Partial Public Class CParameterInfo
                 Return False
             Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True
-            Case CAuthSetting.EAuthModeSimple.AccountTrackReadOnlyDepartmentCode
+            Case CAuthSetting.EAuthModeSimple.MiddleServer
                 Return False
 
         End Select
@@ -270,10 +269,10 @@ Partial Public Class CParameterInfo
     ''' <param name="objAuthSetting">認証設定</param>
     ''' <returns>トラック設定を行う場合true、しない場合false</returns>
     ''' <remarks></remarks>
-    Public Function DoTrackSetting_MideVan(ByVal objAuthSetting As DataObjectV62.Device.UserAuth.CAuthSetting) As Boolean
+    Public Function DoTrackSetting_MideVan(ByVal objAuthSetting As CAuthSetting) As Boolean
 
-        ' The read-only department code modes and ProgramKeySetting are not listed, so they get no
-        ' track settings. TitleSetting and the modes that change department codes do.
+        ' The server modes without a track are not listed, so they get no track
+        ' settings. The server and external-server modes with a track do.
         Select Case objAuthSetting.SimpleAuthenticateMode_MideVan
             Case CAuthSetting.EAuthModeSimple_MideVan.None
                 'なし
@@ -289,13 +288,13 @@ Partial Public Class CParameterInfo
                 Return False
             Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.TitleSetting
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.AccountInformationAndDepartmentCode
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.AccountTrackAndDepartmentCode
+            Case CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.TextSetting
+            Case CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                 Return False
         End Select
         Return False
@@ -309,7 +308,7 @@ Partial Public Class CParameterInfo
     ''' <param name="objAuthMode">認証モード</param>
     ''' <returns>認証設定を行う場合true、しない場合false</returns>
     ''' <remarks></remarks>
-    Public Function DoAuthSetting(ByVal objAuthSetting As DataObjectV62.Device.UserAuth.CAuthSetting, ByVal objAuthMode As CAuthMode) As Boolean
+    Public Function DoAuthSetting(ByVal objAuthSetting As CAuthSetting, ByVal objAuthMode As CAuthMode) As Boolean
 
         Select Case objAuthSetting.SimpleAuthenticateMode_MideVan
             Case CAuthSetting.EAuthModeSimple_MideVan.None
@@ -326,25 +325,25 @@ Partial Public Class CParameterInfo
             Case CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                 'パスワードトラック認証
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.ExtServerAuth
+            Case CAuthSetting.EAuthModeSimple_MideVan.ErrorMode
                 Return False
-            Case CAuthSetting.EAuthModeSimple_MideVan.AccountTrackReadOnlyDepartmentCode
+            Case CAuthSetting.EAuthModeSimple_MideVan.Server
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.AccountTrackAndDepartmentCode
+            Case CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.AccountInformationReadOnlyDepartmentCode
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.AccountInformationAndDepartmentCode
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.ProgramKeySetting
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.TitleSetting
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.TextSetting
+            Case CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                 Return False
         End Select
         ' Unlike the other mode checks, any mode not listed here counts as having auth settings.
-        ' Note that ExtServerAuth is False here but True in DoAuthSetting_MideVan.
+        ' Note that ErrorMode is False here but True in DoAuthSetting_MideVan.
         Return True
 
     End Function
@@ -355,9 +354,9 @@ Partial Public Class CParameterInfo
     ''' <param name="objAuthMode">認証モード</param>
     ''' <returns>認証設定を行う場合true、しない場合false</returns>
     ''' <remarks></remarks>
-    Public Function DoAuthSetting_MideVan(ByVal objAuthSetting As DataObjectV62.Device.UserAuth.CAuthSetting, ByVal objAuthMode As CAuthMode) As Boolean
+    Public Function DoAuthSetting_MideVan(ByVal objAuthSetting As CAuthSetting, ByVal objAuthMode As CAuthMode) As Boolean
 
-        ' This matches DoAuthSetting except for two points: ExtServerAuth is True here, and
+        ' This matches DoAuthSetting except for two points: ErrorMode is True here, and
         ' unlisted modes are decided by objAuthMode.AuthType instead of defaulting to True.
         Select Case objAuthSetting.SimpleAuthenticateMode_MideVan
             Case CAuthSetting.EAuthModeSimple_MideVan.None
@@ -375,22 +374,22 @@ Partial Public Class CParameterInfo
             Case CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                 'パスワードトラック認証
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.ExtServerAuth
+            Case CAuthSetting.EAuthModeSimple_MideVan.ErrorMode
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.AccountTrackReadOnlyDepartmentCode
+            Case CAuthSetting.EAuthModeSimple_MideVan.Server
                 'アカウントトラック認証
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.AccountTrackAndDepartmentCode
+            Case CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.AccountInformationReadOnlyDepartmentCode
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.AccountInformationAndDepartmentCode
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.ProgramKeySetting
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.TitleSetting
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                 Return True
-            Case CAuthSetting.EAuthModeSimple_MideVan.TextSetting
+            Case CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                 Return False
             Case Else
                 ' Only modes outside the simple list reach this point. They are decided by the
@@ -603,30 +602,30 @@ Partial Public Class CParameterInfo
         Dim blnMono As Boolean = objDeviceInfo.IsMonoMachine
 
         ' Track columns also depend on whether the device uses password tracking.
-        myTrackListColumn = CTrack.CreateListColumns(IsTrackTypePassword(objDeviceInfo), blnMono)
-        myUserListColumn = CUser.CreateListColumns(blnMono)
-        myAbbrListColumn = CAbbr.CreateListColumns()
-        myGroupAbbrListColumn = CGroupAbbr.CreateListColumns()
-        myProgramKeyListColumn = CProgramKey.CreateListColumns()
-        myPrefixSuffixListColumn = CPrefixSuffix.CreateListColumns()
-        mySubjectListColumn = CSubjectContent.CreateListSubjectColumns()
-        myContentListColumn = CSubjectContent.CreateListContentColumns()
+        myTrackListColumn = Utility.CTrack.CreateListColumns(IsTrackTypePassword(objDeviceInfo), blnMono)
+        myUserListColumn = Utility.CUser.CreateListColumns(blnMono)
+        myAbbrListColumn = Utility.CAbbr.CreateListColumns()
+        myGroupAbbrListColumn = Utility.CGroupAbbr.CreateListColumns()
+        myProgramKeyListColumn = Utility.CProgramKey.CreateListColumns()
+        myPrefixSuffixListColumn = Utility.CPrefixSuffix.CreateListColumns()
+        mySubjectListColumn = Utility.CSubjectContent.CreateListSubjectColumns()
+        myContentListColumn = Utility.CSubjectContent.CreateListContentColumns()
 
         myBoxListColumn = Utility.CBox.CreateListColumns()
 
-        myDeviceBasicInfoColumn = CDeviceBasicInfo.CreateBasicListColumns()
-        myDeviceLastAccessInfoColumn = CDeviceBasicInfo.CreateLastAccessListColumns()
-        myDeviceStatusInfoColumn = CDeviceBasicInfo.CreateDeviceStatusListColumns()
-        myDeviceOptionInfoColumn = CDeviceSystemInfo.CreateListColumns()
-        myDeviceFWVersionInfoColumn = CDeviceSystemInfo.CreateListColumns()
-        myDeviceCounterInfoColumn = CDeviceCounterInfo.CreateListColumns()
+        myDeviceBasicInfoColumn = Utility.CDeviceBasicInfo.CreateBasicListColumns()
+        myDeviceLastAccessInfoColumn = Utility.CDeviceBasicInfo.CreateLastAccessListColumns()
+        myDeviceStatusInfoColumn = Utility.CDeviceBasicInfo.CreateDeviceStatusListColumns()
+        myDeviceOptionInfoColumn = Utility.CDeviceSystemInfo.CreateListColumns()
+        myDeviceFWVersionInfoColumn = Utility.CDeviceSystemInfo.CreateListColumns()
+        myDeviceCounterInfoColumn = Utility.CDeviceCounterInfo.CreateListColumns()
 
-        myRunSettingColumn = CRunSetting.CreateListColumns()
-        myFingerVeinColumn = CFingerVein.CreateListColumns()
+        myRunSettingColumn = Utility.CRunSetting.CreateListColumns()
+        myFingerVeinColumn = Utility.CFingerVein.CreateListColumns()
 
-        myDomainNameListColumn = CAuthServerSetting.CreateListColumns()
+        myDomainNameListColumn = Utility.CAuthServerSetting.CreateListColumns()
 
-        myPageNameListColumn = CSubjectContent.CreateListPageNameColumns()
+        myPageNameListColumn = Utility.CSubjectContent.CreateListPageNameColumns()
 
     End Sub
 

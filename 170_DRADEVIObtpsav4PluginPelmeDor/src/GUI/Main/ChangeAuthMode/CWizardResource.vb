@@ -17,7 +17,7 @@ Namespace GUI.Main.ChangeAuthMode
         Public Shared SuccessMessage As String = CResource.GetResource("Complete_Write_NewAuthMode", "", "")
         Public Shared FailsMessage As String = CResource.GetResource("Failed_Write_NewAuthMode", "", "")
         ''' <summary>
-        ''' Maps a simple mode to its localized label. Undefined and any value outside the listed
+        ''' Maps a simple mode to its localized label. ErrorMode and any value outside the listed
         ''' cases both return an empty string, so callers cannot tell them apart by the result.
         ''' </summary>
         Public Shared Function GetAuthModeDisplayExpression(ByVal SimpleAuthenticateMode As EAuthModeSimple) As String
@@ -28,13 +28,13 @@ Namespace GUI.Main.ChangeAuthMode
                     Return CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
                 Case EAuthModeSimple.TrackPasswordOnly
                     Return CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
-                Case EAuthModeSimple.UserAuth_Device
+                Case EAuthModeSimple.UserAuth
                     Return CResource.GetResource("AuthModeSimple_UserAuth_Device", "", "")
                 Case EAuthModeSimple.UserAuthAndTrack
                     Return CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
                 Case EAuthModeSimple.MiddleServer
                     Return CResource.GetResource("AuthModeSimple_MiddleServer", "", "")
-                Case EAuthModeSimple.Undefined
+                Case EAuthModeSimple.ErrorMode
                     Return ""
                 Case Else
                     Return ""
@@ -53,7 +53,7 @@ Namespace GUI.Main.ChangeAuthMode
                     Return CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
                 Case EAuthModeSimple_MideVan.TrackPasswordOnly
                     Return CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
-                Case EAuthModeSimple_MideVan.UserAuth_Device
+                Case EAuthModeSimple_MideVan.UserAuth
                     Return CResource.GetResource("AuthModeSimple_UserAuth_Device", "", "")
                 Case EAuthModeSimple_MideVan.UserAuthAndTrack
                     ' Uses its own _MideVan key, so this mode's label can differ from the label for
@@ -73,7 +73,7 @@ Namespace GUI.Main.ChangeAuthMode
                     Return CResource.GetResource("AuthModeSimple_UserAuthAndExtServer", "", "")
                 Case EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                     Return CResource.GetResource("AuthModeSimple_UserAuthAndTrackAndExtServer", "", "")
-                Case EAuthModeSimple_MideVan.Undefined
+                Case EAuthModeSimple_MideVan.ErrorMode
                     Return ""
                 Case Else
                     Return ""

@@ -40,7 +40,7 @@ Namespace GUI.Main.ChangeAuthMode
         ''' Target mode the wizard will write. It stays Undefined until chosen, and the resource
         ''' class labels Undefined as an empty string.
         ''' </summary>
-        Private m_AffterSimpleAuthenticateMode As EAuthModeSimple_MideVan = EAuthModeSimple_MideVan.Undefined
+        Private m_AffterSimpleAuthenticateMode As EAuthModeSimple_MideVan = EAuthModeSimple_MideVan.ErrorMode
 
         ' Assigned AuthUser setting value
         Private m_AssignedAuthUser As Integer = 1
