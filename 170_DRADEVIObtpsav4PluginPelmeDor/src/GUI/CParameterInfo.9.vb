@@ -715,7 +715,7 @@ Namespace GUI
 
             '// Support Track Type Simple is Track with Password Only, return true
             If objDeviceInfo.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode _
-                = Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackReadPasswordWithoutAccount Then
+                = Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
                 '// Return True
                 Return True
 
@@ -858,11 +858,11 @@ Namespace GUI
                     '// None
                     Return CResource.GetResource("AuthModeSimple_None", "", "")
 
-                Case Device.UserAuth.CAuthSetting.EAuthModeSimple.Account
+                Case Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                     '// Track Account
                     Return CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
 
-                Case Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackReadPasswordWithoutAccount
+                Case Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     '// Track Password Only
                     Return CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
 
@@ -876,7 +876,7 @@ Namespace GUI
 
                 ' This mode and any unlisted value have no display resource and show as an empty
                 ' string.
-                Case Device.UserAuth.CAuthSetting.EAuthModeSimple.Both_UserAuth_and_TrckAcount_and_Pwd
+                Case Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
                     Return ""
 
                 Case Else

@@ -50,10 +50,10 @@ Public Class CAuthSetting
     ''' <param name="objAuthSetting">認証設定</param>
     ''' <returns>True:認証+印刷　：False:それ以外</returns>
     Public Shared Function IsUserAuthAndTrack(ByVal objAuthSetting As DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting) As Boolean
-        ' Only AssignedMode returns True, and every other mode, AuthAndTrack included, returns
-        ' False.
+        ' Only UserAuthAndTrack returns True, and every other mode, TrackPasswordOnly included,
+        ' returns False.
         Select Case objAuthSetting.SimpleAuthenticateMode
-            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.AssignedMode
+            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True
             Case Else
                 Return False
@@ -342,11 +342,11 @@ Public Class CAuthSetting
                 'NGName:0426-0002 HDD非搭載機器に対応した際に数値変換部分を耐障害性の高い実装にした
                 Exit Sub
             End Try
-            ' In AssignedMode the stored count is first divided by ten with 0.05 added, then CInt
+            ' In UserAuthAndTrack the stored count is first divided by ten with 0.05 added, then CInt
             ' rounds halves to even: 200 gives 20.05 and so 20, 995 gives 99.55 and so 100, 4
             ' gives 0.45 and so 0.
             If .SimpleAuthenticateMode = _
-                  DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.AssignedMode Then
+                  DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
 
                 '
                 '                ｘX：割当モードのヘルプ記載of対象認証登録可能数　100
@@ -392,14 +392,14 @@ Public Class CAuthSetting
                 End If
 
             End If
-            ' This runs after the AssignedMode branch whatever the mode. AuthAndPrint and
-            ' AuthAndTrack get 0, AuthOnly gets the full MaxEntry, and any other mode keeps its
+            ' This runs after the UserAuthAndTrack branch whatever the mode. TrackAccount and
+            ' TrackPasswordOnly get 0, UserAuth gets the full MaxEntry, and any other mode keeps its
             ' current value.
             Select Case .SimpleAuthenticateMode
-                Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.AuthAndPrint, _
-                     DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.AuthAndTrack
+                Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount, _
+                     DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     .AuthMode.AssignedAuthUser = "0"
-                Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.AuthOnly
+                Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     .AuthMode.AssignedAuthUser = objAuthentication.AuthCapability.MaxEntry
                 Case Else
 

@@ -123,7 +123,7 @@ Namespace GUI.Main.AuthRestore
                     Return True
                 Case DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
-                Case DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.ICCardAuth
+                Case DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
             End Select
             Return False
 
@@ -146,7 +146,7 @@ Namespace GUI.Main.AuthRestore
                 Case DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
 
-                Case DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.ICCardAuth
+                Case DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
             End Select
             Return False
 
@@ -195,9 +195,9 @@ Namespace GUI.Main.AuthRestore
         End Function
 
         Private Sub SetAuthenticateMode()
-            If Me.m_AuthRestoreSetting.Device.DeviceDataB01.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.ExCardType _
-            OrElse Me.m_AuthRestoreSetting.Device.DeviceDataB01.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.GSetOrRelGlobal _
-            OrElse Me.m_AuthRestoreSetting.Device.DeviceDataB01.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.ExtEquipmentSetting Then
+            If Me.m_AuthRestoreSetting.Device.DeviceDataB01.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode _
+            OrElse Me.m_AuthRestoreSetting.Device.DeviceDataB01.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer _
+            OrElse Me.m_AuthRestoreSetting.Device.DeviceDataB01.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer Then
                 Dim iModeSimple As DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple = Me.m_AuthRestoreSetting.Device.DeviceDataB01.Authentication.AuthSetting.SimpleAuthenticateMode
             End If
 
@@ -205,8 +205,8 @@ Namespace GUI.Main.AuthRestore
 
         ''' <summary>
         ''' Maps the MideVan mode to its display label, with several modes sharing one label. For
-        ''' example, ICCardAuth and ExtEquipmentSetting both show the UserAuth text, and
-        ''' UserAuth_Track_Simple shows the UserAuthAndTrack text.
+        ''' example, Server and UserAuthAndExtServer both show the UserAuth text, and
+        ''' UserAuthAndTrackAndExtServer shows the UserAuthAndTrack text.
         ''' </summary>
         Private Function GetAuthModeDisplayExpression_MideVan(ByVal objAuthSetting As DataObjectV62.Device.UserAuth.CAuthSetting) As String
 
@@ -218,17 +218,17 @@ Namespace GUI.Main.AuthRestore
                 Case DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                     Return CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
                 Case DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth, _
-                     DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ICCardAuth, _
-                     DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.GSetOrRelGlobal, _
-                     DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ExtEquipmentSetting
+                     DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server, _
+                     DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer, _
+                     DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                     Return CResource.GetResource("AuthModeSimple_UserAuth", "", "")
                 Case DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, _
-                    DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth_Track, _
-                    DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth_Simple, _
-                    DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth_Track_Simple
+                    DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer, _
+                    DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer, _
+                    DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                     Return CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-                ' Screen_lock gets no label, the same as values not listed.
-                Case DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Screen_lock
+                ' MiddleServer gets no label, the same as values not listed.
+                Case DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                     Return ""
                 Case Else
                     Return ""

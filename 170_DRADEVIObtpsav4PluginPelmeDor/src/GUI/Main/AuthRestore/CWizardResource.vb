@@ -35,7 +35,7 @@ Namespace GUI.Main.AuthRestore
 
                 Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrack")
-                Case CAuthSetting.EAuthModeSimple.premierAuth 'Add 2013.06.11 premier6
+                Case CAuthSetting.EAuthModeSimple.MiddleServer 'Add 2013.06.11 premier6
                     Return ""
                 Case Else
                     Return ""
@@ -53,7 +53,7 @@ Namespace GUI.Main.AuthRestore
         '''  </history>
         Public Shared Function GetAuthModeDisplayExpression_MideVan(ByVal objAuthSetting As CAuthSetting) As String
             ' This is the extended mode set with the server modes added. The first five cases use
-            ' the same resource keys as GetAuthModeDisplayExpression. ProximityCardOnly and
+            ' the same resource keys as GetAuthModeDisplayExpression. MiddleServer and
             ' unlisted modes return an empty string.
             Select Case objAuthSetting.SimpleAuthenticateMode_MideVan
 
@@ -71,7 +71,7 @@ Namespace GUI.Main.AuthRestore
 
                 Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                     Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrack")
-                Case CAuthSetting.EAuthModeSimple_MideVan.DeviceAndExtServer 'User Auth Limitation & Account Auth Limitation & ExtServer
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer 'User Auth Limitation & Account Auth Limitation & ExtServer
                     Return Library.CResource.GetResource("AuthModeSimple_DeviceAndExtServer")
                 Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer 'ExtServer
                     Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrackAndExtServer")
@@ -83,7 +83,7 @@ Namespace GUI.Main.AuthRestore
                     Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndServer")
                 Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                     Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrackAndServer")
-                Case CAuthSetting.EAuthModeSimple_MideVan.ProximityCardOnly
+                Case CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                     Return ""
                 Case Else
                     Return ""

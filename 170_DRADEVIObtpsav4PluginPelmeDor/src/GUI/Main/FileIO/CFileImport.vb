@@ -283,15 +283,15 @@ Namespace GUI.Main.FileIO
                     bOptionConflict = True
                 End If
                 'デバイス認証
-                If importDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.IrisCentralAuthentication OrElse _
-                     importDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.GlobalAccessAuthCode Then
+                If importDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer OrElse _
+                     importDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer Then
                     If importDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> _CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan Then
                         result = False
                         bAuthType = True
                     End If
                 End If
-                If _CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.IrisCentralAuthentication OrElse _
-                     _CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.GlobalAccessAuthCode Then
+                If _CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer OrElse _
+                     _CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer Then
                     If importDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> _CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan Then
                         result = False
                         bAuthType = True
