@@ -154,11 +154,11 @@ Namespace GUI
                 ' This runs last among the auth nodes because it reads flags set by every block
                 ' above it.
                 If IsAuthSettingError() = True Then
-                    Call SetNodeText(NodeType.OnError, CPelmeDorTypes.FunctionTreeNodeType.AuthSetting)
+                    Call SetNodeText(NodeType.OnError, TreeItem_AuthSetting)
                 ElseIf IsAuthSettingEdited() = True Then
-                    Call SetNodeText(NodeType.Edited, CPelmeDorTypes.FunctionTreeNodeType.AuthSetting)
+                    Call SetNodeText(NodeType.Edited, TreeItem_AuthSetting)
                 Else
-                    Call SetNodeText(NodeType.Normal, CPelmeDorTypes.FunctionTreeNodeType.AuthSetting)
+                    Call SetNodeText(NodeType.Normal, TreeItem_AuthSetting)
                 End If
 
                 ' Only the box flag drives this node, and box state is not part of
@@ -185,11 +185,11 @@ Namespace GUI
         ''' UpdateAuthTree copies into the LDAP, PrintEasy and extension server slots.
         ''' </summary>
         Private Function IsAuthSettingError() As Boolean
-            If myIsErrorNode(CPelmeDorTypes.FunctionTreeNodeType.AuthSetting) = True OrElse _
+            If myIsErrorNode(TreeItem_AuthSetting) = True OrElse _
                 myIsErrorNode(TreeItem_AuthModeServer) = True OrElse _
                 myIsErrorNode(TreeItem_AuthModeServerSetting) = True OrElse _
-                myIsErrorNode(CPelmeDorTypes.FunctionTreeNodeType.TrackSetting) = True OrElse _
-                myIsErrorNode(CPelmeDorTypes.FunctionTreeNodeType.UserSetting) = True OrElse _
+                myIsErrorNode(TreeItem_TrackSetting) = True OrElse _
+                myIsErrorNode(TreeItem_UserSetting) = True OrElse _
                 myIsErrorNode(TreeItem_AuthLdapServerSetting) = True OrElse _
                 myIsErrorNode(TreeItem_PrintEasyAuthentication) = True OrElse _
                 myIsErrorNode(TreeItem_ProhibitionSetting) = True OrElse _
@@ -208,11 +208,11 @@ Namespace GUI
         ''' cannot make the node show Edited while its error is ignored, or the other way round.
         ''' </summary>
         Private Function IsAuthSettingEdited() As Boolean
-            If myIsEditedNode(CPelmeDorTypes.FunctionTreeNodeType.AuthSetting) = True OrElse _
+            If myIsEditedNode(TreeItem_AuthSetting) = True OrElse _
                 myIsEditedNode(TreeItem_AuthModeServer) = True OrElse _
                 myIsEditedNode(TreeItem_AuthModeServerSetting) = True OrElse _
-                myIsEditedNode(CPelmeDorTypes.FunctionTreeNodeType.TrackSetting) = True OrElse _
-                myIsEditedNode(CPelmeDorTypes.FunctionTreeNodeType.UserSetting) = True OrElse _
+                myIsEditedNode(TreeItem_TrackSetting) = True OrElse _
+                myIsEditedNode(TreeItem_UserSetting) = True OrElse _
                 myIsEditedNode(TreeItem_AuthLdapServerSetting) = True OrElse _
                 myIsEditedNode(TreeItem_PrintEasyAuthentication) = True OrElse _
                 myIsEditedNode(TreeItem_ProhibitionSetting) = True OrElse _
@@ -282,9 +282,9 @@ Namespace GUI
             If CAuthSetting.IsError(objAuthSetting) Then
                 ' Only the flag is set here. The AuthSetting node's text is written at the end of
                 ' UpdateAuthTree from all of the child flags.
-                myIsErrorNode(CPelmeDorTypes.FunctionTreeNodeType.AuthSetting) = True
+                myIsErrorNode(TreeItem_AuthSetting) = True
             ElseIf CAuthSetting.IsEdited(objAuthSetting) Then
-                myIsEditedNode(CPelmeDorTypes.FunctionTreeNodeType.AuthSetting) = True
+                myIsEditedNode(TreeItem_AuthSetting) = True
             End If
 
         End Sub
@@ -294,7 +294,7 @@ Namespace GUI
             Dim intNodeIndex As Integer
             ' The Check methods share one rule: error wins over edited, and with neither, the text
             ' goes back to Normal but no flag is cleared.
-            intNodeIndex = CPelmeDorTypes.FunctionTreeNodeType.TrackSetting
+            intNodeIndex = TreeItem_TrackSetting
             '2009/03/09
             If CTrack.IsError(objTrackCollection) Then
                 SetNodeText(NodeType.OnError, intNodeIndex)
@@ -311,7 +311,7 @@ Namespace GUI
         'Check if User node needs update. If NeedUpdate is true, User are changed.
         Private Sub CheckUserUpdate(ByVal objUserCollection As Device.UserAuth.CUserInfoCollection)
             Dim intNodeIndex As Integer
-            intNodeIndex = CPelmeDorTypes.FunctionTreeNodeType.UserSetting
+            intNodeIndex = TreeItem_UserSetting
             '2009/03/09
             If CUser.IsError(objUserCollection) Then
                 SetNodeText(NodeType.OnError, intNodeIndex)
@@ -632,11 +632,11 @@ Namespace GUI
                 If IsAddressSettingError() = True Then
                     ' This must follow the Check calls above, because it reads the flags they set.
                     ' An Address child missing from both helper lists would never mark this node.
-                    SetNodeText(NodeType.OnError, CPelmeDorTypes.FunctionTreeNodeType.Address)
+                    SetNodeText(NodeType.OnError, TreeItem_AddressInfo)
                 ElseIf IsAddressSettingEdited() = True Then
-                    SetNodeText(NodeType.Edited, CPelmeDorTypes.FunctionTreeNodeType.Address)
+                    SetNodeText(NodeType.Edited, TreeItem_AddressInfo)
                 Else
-                    SetNodeText(NodeType.Normal, CPelmeDorTypes.FunctionTreeNodeType.Address)
+                    SetNodeText(NodeType.Normal, TreeItem_AddressInfo)
                 End If
 
             Catch ex As Exception
@@ -651,8 +651,8 @@ Namespace GUI
         Private Function IsAddressSettingError() As Boolean
             ' This is True if any address child has an error: abbreviations, groups, program keys,
             ' page names, title, text and prefix.
-            If myIsErrorNode(CPelmeDorTypes.FunctionTreeNodeType.Abbr) = True OrElse _
-                myIsErrorNode(CPelmeDorTypes.FunctionTreeNodeType.GroupAbbr) = True OrElse _
+            If myIsErrorNode(TreeItem_AddressSetting) = True OrElse _
+                myIsErrorNode(TreeItem_GroupSetting) = True OrElse _
                 myIsErrorNode(TreeItem_ProgramKeySetting) = True OrElse _
                 myIsErrorNode(TreeItem_PageNameSetting) = True OrElse _
                 myIsErrorNode(TreeItem_TitleSetting) = True OrElse _
@@ -666,8 +666,8 @@ Namespace GUI
         End Function
 
         Private Function IsAddressSettingEdited() As Boolean
-            If myIsEditedNode(CPelmeDorTypes.FunctionTreeNodeType.Abbr) = True OrElse _
-                myIsEditedNode(CPelmeDorTypes.FunctionTreeNodeType.GroupAbbr) = True OrElse _
+            If myIsEditedNode(TreeItem_AddressSetting) = True OrElse _
+                myIsEditedNode(TreeItem_GroupSetting) = True OrElse _
                 myIsEditedNode(TreeItem_ProgramKeySetting) = True OrElse _
                 myIsEditedNode(TreeItem_PageNameSetting) = True OrElse _
                 myIsEditedNode(TreeItem_TitleSetting) = True OrElse _
@@ -706,7 +706,7 @@ Namespace GUI
             Dim intNodeIndex As Integer
             ' The flag index is the FunctionTreeNodeType value itself, not a position from
             ' NodeToIndex.
-            intNodeIndex = CPelmeDorTypes.FunctionTreeNodeType.Abbr
+            intNodeIndex = TreeItem_AddressSetting
 
             If CAbbr.IsError(objAbbrCollection) Then
                 SetNodeText(NodeType.OnError, intNodeIndex)

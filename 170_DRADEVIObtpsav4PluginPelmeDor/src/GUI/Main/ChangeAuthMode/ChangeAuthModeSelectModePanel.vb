@@ -160,7 +160,7 @@ Public Class ChangeAuthModeSelectModePanel
     Private Sub UpdateList()
         ' Rebuilds the list of modes reachable from the current SimpleAuthenticateMode_MideVan. The
         ' current mode itself is never listed, and each item's Tag holds the target enum value. A
-        ' current mode outside the four groups, such as VolHidOffLocV4, leaves the list empty.
+        ' current mode outside the four groups, such as ErrorMode, leaves the list empty.
         Dim item As ListViewItem
 
         Dim value As String 'リストに表示する認証方式
@@ -181,20 +181,20 @@ Public Class ChangeAuthModeSelectModePanel
 
 
             '*****ユーザーID認証*****
-            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.NONE,
-                 DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Local,
+            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None,
+                 DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth,
                  DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server,
-                 DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocalCard,
-                 DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ServerCard
+                 DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount,
+                 DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
 
 
-                ' Example: current Local lists Server, LocalCard, ServerCard and NONE in that
-                ' order. Current NONE lists Local, Server, LocalCard and ServerCard.
-                If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Local) = False Then
+                ' Example: current UserAuth lists Server, TrackAccount, TrackPasswordOnly and None in that
+                ' order. Current None lists UserAuth, Server, TrackAccount and TrackPasswordOnly.
+                If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth) = False Then
 
-                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Local)
+                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth)
                     item = Me.lstAuthTemplate.Items.Add(value)
-                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Local
+                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth
 
                 End If
 
@@ -207,143 +207,143 @@ Public Class ChangeAuthModeSelectModePanel
 
                 End If
 
-                If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocalCard) = False Then
+                If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount) = False Then
 
-                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocalCard)
+                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount)
                     item = Me.lstAuthTemplate.Items.Add(value)
-                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocalCard
+                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
 
                 End If
 
-                If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ServerCard) = False Then
+                If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly) = False Then
 
-                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ServerCard)
+                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly)
                     item = Me.lstAuthTemplate.Items.Add(value)
-                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ServerCard
+                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
 
                 End If
 
 
-                If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.NONE) = False Then
+                If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None) = False Then
 
-                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.NONE)
+                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None)
                     item = Me.lstAuthTemplate.Items.Add(value)
-                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.NONE
+                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None
 
                 End If
 
                 'ここでdefaultは何もしない
 
                 '*****クレデンシャル認証*****
-            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocCardCre,
-                 DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.VolNekCre
+            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer,
+                 DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
 
 
                 ' From a credential mode only the other credential mode is offered, plus
-                ' LocalCard, ServerCard and NONE when the device is not in PKI mode. With
+                ' TrackAccount, TrackPasswordOnly and None when the device is not in PKI mode. With
                 ' IsPkiMode True the list holds a single item.
-                If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocCardCre) = False Then
+                If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer) = False Then
 
-                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocCardCre)
+                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer)
                     item = Me.lstAuthTemplate.Items.Add(value)
-                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocCardCre
+                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer
 
                 End If
 
-                If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.VolNekCre) = False Then
+                If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer) = False Then
 
-                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.VolNekCre)
+                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer)
                     item = Me.lstAuthTemplate.Items.Add(value)
-                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.VolNekCre
+                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
 
                 End If
 
                 '5.00対応   2012/11/09
                 If m_WizardSetting.Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Security.IsPkiMode = False Then
-                    ' These three need no equality guard: the current mode is LocCardCre or
-                    ' VolNekCre in this branch, so it can never be one of them.
-                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocalCard)
+                    ' These three need no equality guard: the current mode is UserAuthAndServer or
+                    ' UserAuthAndExtServer in this branch, so it can never be one of them.
+                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount)
                     item = Me.lstAuthTemplate.Items.Add(value)
-                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocalCard
+                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
                     '----------------------------------------------------------------------------------------------------------------------------
-                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ServerCard)
+                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly)
                     item = Me.lstAuthTemplate.Items.Add(value)
-                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ServerCard
+                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                     '----------------------------------------------------------------------------------------------------------------------------
 
-                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.NONE)
+                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None)
                     item = Me.lstAuthTemplate.Items.Add(value)
-                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.NONE
+                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None
 
                 End If
 
                 '*****ユーザーID＋クレデンシャル認証*****
-            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ServerNumCre,
-                 DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocalNumCre
+            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer,
+                 DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
 
-                ' Unlike the credential group, LocalCard, ServerCard and NONE below are added
+                ' Unlike the credential group, TrackAccount, TrackPasswordOnly and None below are added
                 ' without any IsPkiMode check, so this group always lists four items.
-                If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ServerNumCre) = False Then
+                If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer) = False Then
 
-                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ServerNumCre)
+                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer)
                     item = Me.lstAuthTemplate.Items.Add(value)
-                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ServerNumCre
+                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
 
                 End If
 
-                If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocalNumCre) = False Then
+                If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer) = False Then
 
-                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocalNumCre)
+                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer)
                     item = Me.lstAuthTemplate.Items.Add(value)
-                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocalNumCre
+                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
 
                 End If
 
                 '----------------------------------------------------------------------------------------------------------------------------
-                value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocalCard)
+                value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount)
                 item = Me.lstAuthTemplate.Items.Add(value)
-                item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocalCard
+                item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
                 '----------------------------------------------------------------------------------------------------------------------------
-                value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ServerCard)
+                value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly)
                 item = Me.lstAuthTemplate.Items.Add(value)
-                item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ServerCard
+                item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                 '----------------------------------------------------------------------------------------------------------------------------
 
-                value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.NONE)
+                value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None)
                 item = Me.lstAuthTemplate.Items.Add(value)
-                item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.NONE
+                item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None
 
 
                 '*****カードID認証*****
-            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.VolHidTra,
-                 DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.VolPreTra,
-                 DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocCardTra
+            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack,
+                 DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer,
+                 DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
 
 
-                ' Card ID modes move only among themselves; NONE and the user ID modes are never
-                ' offered here. Example: current VolPreTra lists VolHidTra and LocCardTra.
-                If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.VolHidTra) = False Then
+                ' Card ID modes move only among themselves; None and the user ID modes are never
+                ' offered here. Example: current TrackAndServer lists UserAuthAndTrack and UserAuthAndTrackAndServer.
+                If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack) = False Then
 
-                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.VolHidTra)
+                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack)
                     item = Me.lstAuthTemplate.Items.Add(value)
-                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.VolHidTra
+                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
 
                 End If
 
-                If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.VolPreTra) = False Then
+                If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer) = False Then
 
-                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.VolPreTra)
+                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer)
                     item = Me.lstAuthTemplate.Items.Add(value)
-                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.VolPreTra
+                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
 
                 End If
 
 
-                If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocCardTra) = False Then
+                If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer) = False Then
 
-                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocCardTra)
+                    value = CWizardResource.GetAuthModeDisplayExpression_MideVan(DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer)
                     item = Me.lstAuthTemplate.Items.Add(value)
-                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocCardTra
+                    item.Tag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
 
                 End If
 
@@ -392,7 +392,7 @@ Public Class ChangeAuthModeSelectModePanel
     'BoxOptionのEnable/Disable設定
     Private Sub SetOptionEnable()
         ' The checks run in a fixed order. No selection disables the group and turns Next off. A
-        ' current mode of NONE or VolHidOffLocV4 disables it whatever was chosen. A selection
+        ' current mode of None or ErrorMode disables it whatever was chosen. A selection
         ' already refused (m_NextEnable False) disables it. Only then does the table below decide,
         ' and any current/target pair not matched there ends disabled.
         Dim nCurrentMode As DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan
@@ -409,8 +409,8 @@ Public Class ChangeAuthModeSelectModePanel
         '現在のモード取得
         nCurrentMode = m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan
 
-        If nCurrentMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.NONE _
-            OrElse nCurrentMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.VolHidOffLocV4 Then
+        If nCurrentMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None _
+            OrElse nCurrentMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ErrorMode Then
             'ユーザー認証OFF、VolHidOffLocV4の場合は常にDisable
             ChgBoxOptionEnable(False)
             Return
@@ -423,62 +423,62 @@ Public Class ChangeAuthModeSelectModePanel
             Return
         End If
 
-        ' Example: current Local with target ServerCard enables the group, while current Local
+        ' Example: current UserAuth with target TrackPasswordOnly enables the group, while current UserAuth
         ' with target Server falls out of the Select and is disabled. A current mode with no Case
-        ' here, such as VolHidTra, always ends disabled.
+        ' here, such as UserAuthAndTrack, always ends disabled.
         Select Case m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan
-            ' From LocalCard or ServerCard, only a target of Local or NONE allows the box choice.
-            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocalCard, _
-                    DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ServerCard
-                '現在がカードID認証の場合、Local、NONEの時だけ削除・変更
-                If Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Local _
-                    OrElse Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.NONE Then
+            ' From TrackAccount or TrackPasswordOnly, only a target of UserAuth or None allows the box choice.
+            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount, _
+                    DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
+                '現在がカードID認証の場合、UserAuth、NONEの時だけ削除・変更
+                If Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth _
+                    OrElse Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None Then
                     ChgBoxOptionEnable(True)
                     Return
                 End If
-            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Local
-                'ローカル認証の場合、LocalCard、ServerCard、NONEのみ
-                If Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocalCard _
-                    OrElse Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ServerCard _
-                    OrElse Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.NONE Then
+            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth
+                'ローカル認証の場合、TrackAccount、TrackPasswordOnly、NONEのみ
+                If Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount _
+                    OrElse Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly _
+                    OrElse Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None Then
                     ChgBoxOptionEnable(True)
                     Return
                 End If
-            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ServerNumCre
-                'ServerNumCre認証の場合、LocalCard、ServerCard、NONEのみ
-                If Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocalCard _
-                    OrElse Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ServerCard _
-                    OrElse Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.NONE Then
+            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
+                'ServerNumCre認証の場合、TrackAccount、TrackPasswordOnly、NONEのみ
+                If Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount _
+                    OrElse Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly _
+                    OrElse Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None Then
                     ChgBoxOptionEnable(True)
                     Return
                 End If
-            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocCardCre
-                'LocCardCre認証の場合、LocalCard、ServerCard、NONEのみ
-                If Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocalCard _
-                    OrElse Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ServerCard _
-                    OrElse Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.NONE Then
+            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer
+                'LocCardCre認証の場合、TrackAccount、TrackPasswordOnly、NONEのみ
+                If Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount _
+                    OrElse Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly _
+                    OrElse Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None Then
                     ChgBoxOptionEnable(True)
                     Return
                 End If
-            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.VolPreTra
+            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                 'VolPreTra認証の場合、VolHidTraのみ
-                If Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.VolHidTra Then
+                If Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack Then
                     ChgBoxOptionEnable(True)
                     Return
                 End If
-            ' From LocCardTra, only VolHidTra or VolPreTra as target allow the box choice.
-            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocCardTra
-                If Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.VolHidTra _
-                    OrElse Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.VolPreTra Then
+            ' From UserAuthAndTrackAndServer, only UserAuthAndTrack or TrackAndServer as target allow the box choice.
+            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
+                If Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack _
+                    OrElse Me.m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer Then
                     ChgBoxOptionEnable(True)
                     Return
                 End If
-            ' Current Server, VolNekCre or LocalNumCre enable the group for every target that
+            ' Current Server, UserAuthAndExtServer or MiddleServer enable the group for every target that
             ' reaches this point.
             Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server, _
-                    DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.VolNekCre, _
-                    DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocalNumCre
-                '現在がServer、VolNekCre、LocalNumCreの場合は常に削除・変更可
+                    DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer, _
+                    DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
+                '現在がServer、UserAuthAndExtServer、LocalNumCreの場合は常に削除・変更可
                 ChgBoxOptionEnable(True)
                 Return
         End Select
@@ -569,10 +569,10 @@ Public Class ChangeAuthModeSelectModePanel
         ' Uses SimpleAuthenticateMode and EAuthModeSimple, not the _MideVan variants used elsewhere
         ' in this class. Full means the count has reached the limit: with a limit of 1000, 1000
         ' entries return True, and a limit of 0 returns True for any count. Modes other than
-        ' Local, LocalCard and ServerCard always return False.
+        ' UserAuth, TrackAccount and TrackPasswordOnly always return False.
         Dim MaxCount As Integer
 
-        If _DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.Local Then
+        If _DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth Then
             'ローカル認証の場合
             '制限数を取得する。
             MaxCount = _DeviceData.Authentication.GetUserMaxEntryCount()
@@ -580,8 +580,8 @@ Public Class ChangeAuthModeSelectModePanel
             If _DeviceData.Authentication.UserCollection.GetEntryCount() >= MaxCount Then
                 Return True
             End If
-        ElseIf _DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.LocalCard _
-            OrElse _DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.ServerCard Then
+        ElseIf _DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount _
+            OrElse _DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
             'ローカル,サーバーカード認証の場合
             '制限数を取得する。
             MaxCount = _DeviceData.Authentication.GetTrackMaxEntryCount()
@@ -625,16 +625,16 @@ Public Class ChangeAuthModeSelectModePanel
     'MFPキーモードがVendorKMの場合、選択不可とする　add 2011.01.11
     Private Function chkVendorKM() As Boolean
         ' KeyMode must not be Nothing, since Equals is called on it. String.Equals is ordinal, so
-        ' only the exact text "VendorKM" blocks. In that key mode the targets Server, VolNekCre,
-        ' LocalNumCre, LocalCard, LocCardTra and ServerCard are refused. Local, NONE, LocCardCre,
-        ' ServerNumCre, VolHidTra and VolPreTra stay allowed.
+        ' only the exact text "VendorKM" blocks. In that key mode the targets Server, UserAuthAndExtServer,
+        ' MiddleServer, TrackAccount, UserAuthAndTrackAndServer and TrackPasswordOnly are refused. UserAuth, None, UserAuthAndServer,
+        ' UserAuthAndTrackAndExtServer, UserAuthAndTrack and TrackAndServer stay allowed.
         If m_WizardSetting.Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.SystemPermanentSetting.KeyMode.Equals("VendorKM") Then
             If m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server _
-                OrElse m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.VolNekCre _
-                OrElse m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocalNumCre _
-                OrElse m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocalCard _
-                OrElse m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocCardTra _
-                OrElse m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ServerCard Then
+                OrElse m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer _
+                OrElse m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer _
+                OrElse m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount _
+                OrElse m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer _
+                OrElse m_WizardSetting.AffterSimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly Then
                 Return False
             End If
         End If

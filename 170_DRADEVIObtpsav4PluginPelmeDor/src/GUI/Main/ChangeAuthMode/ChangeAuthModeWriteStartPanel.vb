@@ -78,60 +78,60 @@ Namespace GUI.Main.ChangeAuthMode
             ' authentication. AuthTemplateList must therefore hold at least five entries in this
             ' order. Any other mode has no Case and leaves AuthSetting as it was.
             Select Case (m_WizardSetting.AffterSimpleAuthenticateMode)
-                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAndPasswordAuth  'ユーザ名とパスワードによる認証
+                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth  'ユーザ名とパスワードによる認証
                     _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(0)
 
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = Global.DRADEVIO.bt.psa.v4.DataConvertV62.UnityToUnity.V20toV62.UserAuth.CAuthSetting.ConvertItem(_AuthSettingTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
-                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthPass_MideVan 'ユーザ認証(パスワードのみ)
+                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack 'ユーザ認証(パスワードのみ)
                     _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(1)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = Global.DRADEVIO.bt.psa.v4.DataConvertV62.UnityToUnity.V20toV62.UserAuth.CAuthSetting.ConvertItem(_AuthSettingTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     ' AssignedAuthUser is set only for the password-only modes, from the wizard's
                     ' chosen count.
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AssignedAuthUser = m_WizardSetting.AssignedAuthUser.ToString
 
-                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CardAuthPassWord  'カード認証(パスワード入力時)
+                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount  'カード認証(パスワード入力時)
                     _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(2)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = Global.DRADEVIO.bt.psa.v4.DataConvertV62.UnityToUnity.V20toV62.UserAuth.CAuthSetting.ConvertItem(_AuthSettingTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
-                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CardAuth   'カード認証(パスワード入力なし)
+                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly   'カード認証(パスワード入力なし)
                     _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(3)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = Global.DRADEVIO.bt.psa.v4.DataConvertV62.UnityToUnity.V20toV62.UserAuth.CAuthSetting.ConvertItem(_AuthSettingTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
-                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.NOTAuth 'なし（認証しない）
+                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None 'なし（認証しない）
                     _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(4)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = Global.DRADEVIO.bt.psa.v4.DataConvertV62.UnityToUnity.V20toV62.UserAuth.CAuthSetting.ConvertItem(_AuthSettingTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
-                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAndPassword  '外部認証サーバーによる認証
+                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server  '外部認証サーバーによる認証
                     _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(0)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = Global.DRADEVIO.bt.psa.v4.DataConvertV62.UnityToUnity.V20toV62.UserAuth.CAuthSetting.ConvertItem(_AuthSettingTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     ' AuthType and DefaultAuthType must be set after ConvertItem, because
                     ' ConvertItem replaces the whole AuthSetting and would discard them.
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AuthType = "Server"
 
-                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthPass '認証サーバー(パスワードのみ)
+                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer '認証サーバー(パスワードのみ)
                     _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(1)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = Global.DRADEVIO.bt.psa.v4.DataConvertV62.UnityToUnity.V20toV62.UserAuth.CAuthSetting.ConvertItem(_AuthSettingTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AuthType = "Server"
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AssignedAuthUser = m_WizardSetting.AssignedAuthUser.ToString
-                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DvcAndSrvAuthPass  '本体認証・外部認証サーバー認証
+                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer  '本体認証・外部認証サーバー認証
                     _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(0)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = Global.DRADEVIO.bt.psa.v4.DataConvertV62.UnityToUnity.V20toV62.UserAuth.CAuthSetting.ConvertItem(_AuthSettingTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AuthType = "DeviceAndServer"
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.DefaultAuthType = "Server"
-                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DvcAndSvcAuth
+                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                     _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(1)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = Global.DRADEVIO.bt.psa.v4.DataConvertV62.UnityToUnity.V20toV62.UserAuth.CAuthSetting.ConvertItem(_AuthSettingTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AuthType = "DeviceAndServer"
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.DefaultAuthType = "Server"
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AssignedAuthUser = m_WizardSetting.AssignedAuthUser.ToString
-                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MidSvcAuth
+                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                     _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(0)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = Global.DRADEVIO.bt.psa.v4.DataConvertV62.UnityToUnity.V20toV62.UserAuth.CAuthSetting.ConvertItem(_AuthSettingTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AuthType = "MiddleServer"
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.DefaultAuthType = "ExtentionServer"
-                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DeviceAndMidSvc
+                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                     _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(0)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = Global.DRADEVIO.bt.psa.v4.DataConvertV62.UnityToUnity.V20toV62.UserAuth.CAuthSetting.ConvertItem(_AuthSettingTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AuthType = "DeviceAndExtServer"
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.DefaultAuthType = "ExtentionServer"
-                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DeviceAndMidSvcAuth
+                Case Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                     _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(1)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = Global.DRADEVIO.bt.psa.v4.DataConvertV62.UnityToUnity.V20toV62.UserAuth.CAuthSetting.ConvertItem(_AuthSettingTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AuthType = "DeviceAndExtServer"
@@ -142,7 +142,7 @@ Namespace GUI.Main.ChangeAuthMode
             ' Caps AssignedAuthUser at CUser.GetMaxCount for every mode, but only when the value
             ' parses as an integer; non-numeric text is left alone. For example, "500" with a
             ' maximum of 300 becomes "300". This runs before the block below, and that block
-            ' overwrites the value for DeviceAndMidSvc without checking it again.
+            ' overwrites the value for UserAuthAndExtServer without checking it again.
             If Int32.TryParse(m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AssignedAuthUser, retUserCount) = True Then
                 retAllocCount = Utility.CUser.GetMaxCount(m_WizardSetting.Device.DeviceData.Authentication)
                 If retUserCount > retAllocCount Then
@@ -151,9 +151,9 @@ Namespace GUI.Main.ChangeAuthMode
             End If
 
             '外部業務アプリケーションは予約済みの100～300を自動で割り当てる。
-            If m_WizardSetting.AffterSimpleAuthenticateMode = Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MidSvcAuth _
-            OrElse m_WizardSetting.AffterSimpleAuthenticateMode = Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DeviceAndMidSvc _
-            OrElse m_WizardSetting.AffterSimpleAuthenticateMode = Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DeviceAndMidSvcAuth Then
+            If m_WizardSetting.AffterSimpleAuthenticateMode = Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer _
+            OrElse m_WizardSetting.AffterSimpleAuthenticateMode = Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer _
+            OrElse m_WizardSetting.AffterSimpleAuthenticateMode = Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer Then
                 'ExtServerAllocationを引き継ぐ
                 m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.ExtServerAllocation = m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.AuthMode.ExtServerAllocation
                 Dim iMax As Integer = -1
@@ -183,7 +183,7 @@ Namespace GUI.Main.ChangeAuthMode
                 End If
 
                 'ローカルユーザは、上限数-指定外部アプリケーション割り当て数
-                If m_WizardSetting.AffterSimpleAuthenticateMode = Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DeviceAndMidSvc Then
+                If m_WizardSetting.AffterSimpleAuthenticateMode = Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer Then
                     ' The local user count is the device maximum minus the external-service slots.
                     ' For example, MaxEntry "1000" with ExtServerAllocation "300" gives "700".
                     ' iMax and iAllocation are both at least 1 here, but nothing stops the result
@@ -191,7 +191,7 @@ Namespace GUI.Main.ChangeAuthMode
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AssignedAuthUser = (iMax - iAllocation).ToString
                     'IDMタイプは、指定外部アプリケーション割り当て数は入力枠が無いので、同じ値を指定する
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.ExtServerAllocation = iAllocation.ToString
-                ElseIf m_WizardSetting.AffterSimpleAuthenticateMode = Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MidSvcAuth Then
+                ElseIf m_WizardSetting.AffterSimpleAuthenticateMode = Global.DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer Then
 
                 End If
 
