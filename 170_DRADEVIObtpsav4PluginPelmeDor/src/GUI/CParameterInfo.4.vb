@@ -251,6 +251,8 @@ Namespace GUI
 
             '番号とツリーノード設定
             FunctionNodeArray = New System.Windows.Forms.TreeNode(UBound(FunctionValueArray)) {}
+            myIsErrorNode = New Boolean(UBound(FunctionValueArray)) {}
+            myIsEditedNode = New Boolean(UBound(FunctionValueArray)) {}
 
 			'TreeView用アイコン設定
 			Dim iconName As String = ""

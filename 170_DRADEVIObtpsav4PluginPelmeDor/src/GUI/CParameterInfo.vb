@@ -196,13 +196,13 @@ Partial Public Class CParameterInfo
 	''' </summary>
 	Private myIsErrorNode As Boolean()
 	Private myIsEditedNode As Boolean()
-    Private myEditModeString As String()
-    Private mySendModeString As String()
-    Private mySendGroupString As String()
-    Private myTargetModelString As String()
-    Private mySearchKey As String()
+    Private myEditModeString(6) As String
+    Private mySendModeString(13) As String
+    Private mySendGroupString(2) As String
+    Private myTargetModelString(1) As String
+    Private mySearchKey(20) As String
     Private myWellUse As String
-    Private myServerType As String()
+    Private myServerType(5) As String
     Private myEnabledMessage As String
     Private myDisabledMessage As String
     Private myOnMessage As String
@@ -316,7 +316,7 @@ Partial Public Class CParameterInfo
 
 	Private myAdminErrorList As ErrorList.CErrorItemCollection
 
-    Private myWeekDayName As String()
+    Private myWeekDayName(6) As String
 
     Private myRunSettingColumn As CListView.CListColumnCollection
     Private myStartRunning As String

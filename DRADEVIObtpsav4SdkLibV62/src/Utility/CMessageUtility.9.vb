@@ -151,7 +151,7 @@ Partial Public Class CMessageUtility
             ' The caller's variable is replaced with the new object. The instance it pointed to
             ' before is not changed.
             Abbr = obj
-            Abbr.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
+            Abbr.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
             Return True
         Else
             Return False
@@ -168,7 +168,7 @@ Partial Public Class CMessageUtility
 
         If obj IsNot Nothing Then
             GroupAbbr = obj
-            GroupAbbr.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
+            GroupAbbr.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
             Return True
         Else
             Return False
@@ -218,7 +218,7 @@ Partial Public Class CMessageUtility
                     End If
                 End With
             End If
-            ProgramKey.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
+            ProgramKey.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
             Return True
         Else
             Return False
@@ -253,14 +253,14 @@ Partial Public Class CMessageUtility
         Dim obj As Object = serializer.Deserialize(New StringReader(headerNode.OuterXml))
         If obj IsNot Nothing Then
             AuthSetting = obj
-            AuthSetting.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
-            AuthSetting.ServerEditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
-            AuthSetting.ExtensionServerEditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
-            AuthSetting.JobExecutionEditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
+            AuthSetting.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
+            AuthSetting.ServerEditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
+            AuthSetting.ExtensionServerEditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
+            AuthSetting.JobExecutionEditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
             ' AuthDataSearch and StrengthenAuthSetting must be non-Nothing after deserializing, or
             ' these lines throw.
-            AuthSetting.AuthDataSearch.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
-            AuthSetting.StrengthenAuthSetting.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
+            AuthSetting.AuthDataSearch.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
+            AuthSetting.StrengthenAuthSetting.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
 
             ipAddressRangeNodeList = xml.SelectNodes("//AuthSetting/CommonMode/IPAddressRangeSettings/IPAddressRangeList/AddressRange")
             With AuthSetting.CommonMode.IPAddressRangeSettings
@@ -297,7 +297,7 @@ Partial Public Class CMessageUtility
                 ' Only entries with IsEntryInfo True are marked. The others keep the flag they
                 ' were deserialized with.
                 If AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i).IsEntryInfo = True Then
-                    AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
+                    AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
             ' for server function limit list

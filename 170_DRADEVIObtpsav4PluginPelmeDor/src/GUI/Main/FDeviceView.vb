@@ -25,6 +25,7 @@ Namespace GUI.Main
         Friend WithEvents mnuFileExportTrack As New ToolStripMenuItem
         Friend WithEvents mnuFileExportAll As New ToolStripMenuItem
         Friend WithEvents mnuAuthRestore As New ToolStripMenuItem
+        Friend WithEvents mnuAuthModeChange As New ToolStripMenuItem
         Friend WithEvents mnuFileClose As New ToolStripMenuItem
         Friend mnuEdit As New ToolStripMenuItem
         Friend WithEvents mnuEditAdd As New ToolStripMenuItem
@@ -48,7 +49,6 @@ Namespace GUI.Main
         Friend mnuAddressSettingClear As New ToolStripMenuItem
         Friend mnuAbbrSetting As New ToolStripMenuItem
         Friend mnuAuthSetting As New ToolStripMenuItem
-        Friend mnuAuthModeChange As New ToolStripMenuItem
         Friend mnuAuthCounterDivisionChange As New ToolStripMenuItem
         Friend mnuClearCounter As New ToolStripMenuItem
         Friend mnuClearCounterUser As New ToolStripMenuItem
@@ -103,6 +103,7 @@ Namespace GUI.Main
             AddMenu(mnuFileExport, mnuFileExportAll, "GUI.Main.FDeviceView.MenuItem_0_4_3")           ' All
             mnuFile.DropDownItems.Add(New ToolStripSeparator)
             AddMenu(mnuFile, mnuAuthRestore, "GUI.Main.FDeviceView.MenuItem_0_6")                     ' Restore auth settings
+            AddMenu(mnuFile, mnuAuthModeChange, "GUI.Main.FDeviceView.MenuItem_0_7")                  ' Change auth mode
             mnuFile.DropDownItems.Add(New ToolStripSeparator)
             AddMenu(mnuFile, mnuFileClose, "GUI.Main.FDeviceView.MenuItem_0_10")                      ' Close
             AddMenu(Nothing, mnuEdit, "GUI.Main.FDeviceView.MenuItem_1")                              ' Edit
@@ -190,7 +191,7 @@ Namespace GUI.Main
             Dim parent As TreeNode = Nothing
             For i As Integer = 0 To UBound(m_ParameterInfo.FunctionValueArray)
                 Dim nodeType As CPelmeDorTypes.FunctionTreeNodeType = m_ParameterInfo.FunctionValueArray(i)
-                Dim isRoot As Boolean = nodeType.ToString().EndsWith("RootType")
+                Dim isRoot As Boolean = nodeType.ToString().EndsWith("RootType") OrElse nodeType = CPelmeDorTypes.FunctionTreeNodeType.BoxInfo
                 If Not isRoot AndAlso Not HasView(nodeType) Then Continue For
                 Dim node As New TreeNode(m_ParameterInfo.FunctionStringArray(i)) With {.Tag = nodeType, .NodeFont = tvwFunction.Font}
                 m_ParameterInfo.FunctionNodeArray(i) = node
@@ -201,10 +202,10 @@ Namespace GUI.Main
                     parent.Nodes.Add(node)
                 End If
             Next
-            ' Roots without a child that has a window are dropped.
+            ' Roots without a child that has a window are left out of the tree; CParameterInfo
+            ' still keeps their nodes (the admin tree's review reads the admin root's).
             For Each root As TreeNode In tvwFunction.Nodes.Cast(Of TreeNode).ToList()
                 If root.Nodes.Count = 0 AndAlso Not HasView(CType(root.Tag, CPelmeDorTypes.FunctionTreeNodeType)) Then
-                    m_ParameterInfo.FunctionNodeArray(Array.IndexOf(m_ParameterInfo.FunctionValueArray, root.Tag)) = Nothing
                     root.Remove()
                 End If
             Next
@@ -237,7 +238,8 @@ Namespace GUI.Main
                      CPelmeDorTypes.FunctionTreeNodeType.AuthUserType, _
                      CPelmeDorTypes.FunctionTreeNodeType.AddressRootType, _
                      CPelmeDorTypes.FunctionTreeNodeType.AddressSpeedDialType, _
-                     CPelmeDorTypes.FunctionTreeNodeType.AddressGroupType
+                     CPelmeDorTypes.FunctionTreeNodeType.AddressGroupType, _
+                     CPelmeDorTypes.FunctionTreeNodeType.BoxList
                     Return True
             End Select
             Return False
@@ -261,6 +263,8 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpAbbrSetting(info, device, m_ParameterInfo)
                 Case CPelmeDorTypes.FunctionTreeNodeType.AddressGroupType
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
+                Case CPelmeDorTypes.FunctionTreeNodeType.BoxList
+                    Return New MdiChild.BoxInfo.MfpBoxList(info, device, m_ParameterInfo)
             End Select
             Return Nothing
         End Function
@@ -389,6 +393,18 @@ Namespace GUI.Main
             Dim control As New AuthRestore.AuthRestoreControl(Me.TargetDeviceManagementInfo, device, Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath, import.bDeviceConflict, import.CanUseAuthDevice, False, Me.TargetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.SystemPermanentSetting.KeyMode = "VendorKM")
             If Not control.Execute() Then Return
             Me.TargetDeviceManagementInfo = control.ResultManagementInfo
+            LoadDevice()
+        End Sub
+
+        ''' <summary>
+        ''' Changes the device's auth mode through the change-auth-mode wizard, which builds the new
+        ''' auth settings from the program's auth templates and writes them, then loads what the
+        ''' device holds after it.
+        ''' </summary>
+        Private Sub ChangeAuthMode(ByVal sender As Object, ByVal e As EventArgs) Handles mnuAuthModeChange.Click
+            Dim wizard As New ChangeAuthMode.CWizardControl(Me.TargetDeviceManagementInfo, Me.TargetDevice, GetTemplate(), Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath)
+            If Not wizard.Execute() Then Return
+            Me.TargetDeviceManagementInfo = wizard.ResultManagementInfo
             LoadDevice()
         End Sub
 
