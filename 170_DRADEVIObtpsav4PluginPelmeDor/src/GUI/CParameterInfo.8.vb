@@ -704,8 +704,8 @@ Namespace GUI
         'Check if Abbr node needs update. If NeedUpdate is true,  Abbr changed.
         Private Sub CheckAbbrUpdate(ByVal objAbbrCollection As Device.Address.CAbbrCollection)
             Dim intNodeIndex As Integer
-            ' The flag index is the FunctionTreeNodeType value itself, not a position from
-            ' NodeToIndex.
+            ' The flag index is the node's position (TreeItem_AddressSetting), as NodeToIndex
+            ' gives it.
             intNodeIndex = TreeItem_AddressSetting
 
             If CAbbr.IsError(objAbbrCollection) Then

@@ -53,7 +53,28 @@ Namespace SdkLibV62.ComSequence
 
 
         Public Function ConfirmAdmin(ByVal m_DeviceManagementInfo As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo) As Boolean
-
+            ' As SdkLibV42's (086): connect and log in as the administrator, then log out.
+            MyBase.m_LastError = ESDKLIBERROR.NO_ERROR
+            Try
+                If Not MyBase.Connect(m_DeviceManagementInfo) Then
+                    MyBase.m_LastError = ESDKLIBERROR.CONNECT
+                    Return False
+                End If
+                If Not MyBase.Login() Then
+                    MyBase.m_LastError = ESDKLIBERROR.LOGIN
+                    Return False
+                End If
+                Return True
+            Catch ex As Exception
+                MyBase.m_LastError = ESDKLIBERROR.UNKNOWN
+                Return False
+            Finally
+                Try
+                    If Not String.IsNullOrEmpty(MyBase.m_AuthKey) Then MyBase.Logout()
+                    MyBase.myLogger.Close()
+                Catch ex As Exception
+                End Try
+            End Try
         End Function
 
 

@@ -31,27 +31,6 @@ Partial Class UCtlIconListAddress
         '
         Me.imgSendMode.ImageStream = CType(resources.GetObject("imgSendMode.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.imgSendMode.TransparentColor = System.Drawing.Color.Transparent
-        Me.imgSendMode.Images.SetKeyName(0, "")
-        Me.imgSendMode.Images.SetKeyName(1, "")
-        Me.imgSendMode.Images.SetKeyName(2, "")
-        Me.imgSendMode.Images.SetKeyName(3, "")
-        Me.imgSendMode.Images.SetKeyName(4, "")
-        Me.imgSendMode.Images.SetKeyName(5, "")
-        Me.imgSendMode.Images.SetKeyName(6, "")
-        Me.imgSendMode.Images.SetKeyName(7, "")
-        Me.imgSendMode.Images.SetKeyName(8, "")
-        Me.imgSendMode.Images.SetKeyName(9, "")
-        Me.imgSendMode.Images.SetKeyName(10, "")
-        Me.imgSendMode.Images.SetKeyName(11, "")
-        Me.imgSendMode.Images.SetKeyName(12, "")
-        Me.imgSendMode.Images.SetKeyName(13, "")
-        Me.imgSendMode.Images.SetKeyName(14, "")
-        Me.imgSendMode.Images.SetKeyName(15, "")
-        Me.imgSendMode.Images.SetKeyName(16, "")
-        Me.imgSendMode.Images.SetKeyName(17, "")
-        Me.imgSendMode.Images.SetKeyName(18, "")
-        Me.imgSendMode.Images.SetKeyName(19, "")
-        Me.imgSendMode.Images.SetKeyName(20, "")
         '
         'UCtlIconListAddress
         '

@@ -1,0 +1,256 @@
+Imports PluginDefine = DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+Imports DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.Main
+
+''' <summary>
+''' Plug-in 170 as the program drives it (042's OpenDevice: the folders and the device's
+''' management info are set, ConfirmAdmin, then GetDeviceInfoForm, whose window loads the device
+''' when it is shown), against the stand-in device (stubs/OpenApiDevice) started in process with
+''' SdkLibV62.Tests' device-v62.xml.
+''' </summary>
+Public Class Plugin170Tests
+    Implements IDisposable
+
+    Private Const Password As String = "12345678"
+    Private Const CryptoKey As String = "plugin170-tests"
+    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "Plugin170Tests" & Guid.NewGuid().ToString("N"))
+    Private m_Device As OpenApiDevice.DeviceServer
+    Private ReadOnly m_Views As New List(Of Form)
+
+    Public Sub New()
+        Directory.CreateDirectory(m_Folder)
+        ' Users with account tracks (device-v62.xml has users only, track mode None).
+        Dim data As New Xml.XmlDocument
+        data.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device-v62.xml"))
+        data.SelectSingleNode("//AuthSetting/TrackMode/*[local-name()='TrackType']").InnerText = "OnWithUserAuthentication"
+        data.Save(Path.Combine(m_Folder, "device.xml"))
+        m_Device = New OpenApiDevice.DeviceServer(Path.Combine(m_Folder, "device.xml"))
+        m_Device.Start(0)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each view As Form In m_Views
+            view.Dispose()
+        Next
+        m_Device.Stop()
+        Directory.Delete(m_Folder, True)
+    End Sub
+
+    ''' <summary>The plug-in set up as the program sets it up for a device it opens.</summary>
+    Private Function NewPlugin(Optional ByVal localFileName As String = Nothing) As CPelmeDor
+        Dim plugin As New CPelmeDor With {.DataFolderPath = m_Folder & Path.DirectorySeparatorChar, .LogFolderPath = m_Folder, .HelpFolderPath = m_Folder, .CryptoKey = CryptoKey, .MessageBoxTitle = "Plugin170Tests"}
+        Dim dmi As New CDeviceManagementInfo With {.HostAddress = "127.0.0.1:" & m_Device.Port, .RegisterName = "stand-in"}
+        ' As 042's device list gives it (CConverter.BeanToDeviceManagement): every function, loaded by default.
+        For Each func As PluginDefine.CEnumDefine.EFunction In [Enum].GetValues(GetType(PluginDefine.CEnumDefine.EFunction)).Cast(Of PluginDefine.CEnumDefine.EFunction).Distinct()
+            dmi.LoadConfigList.Add(New CLoadConfig(func) With {.CanOperate = plugin.CanOperateFunctionEx(func, dmi.SysObjectId) OrElse plugin.CanOperateFunction(func, dmi.SysObjectId)})
+            dmi.AccessPermissionList.Add(New CAccessPermission(func, True))
+        Next
+        If localFileName IsNot Nothing Then
+            dmi.IsLocalFileManagement = True
+            dmi.LocalFileName = localFileName
+        End If
+        plugin.TargetDeviceManagementInfo = dmi
+        Return plugin
+    End Function
+
+    ''' <summary>
+    ''' Opens the device as the program does after the admin check and shows its window, which
+    ''' loads the device; any dialog on the way is answered with its default button. (The password is
+    ''' set in the management info as a successful ConfirmAdmin leaves it.)
+    ''' </summary>
+    Private Function Open(ByVal plugin As CPelmeDor) As FDeviceView
+        plugin.TargetDeviceManagementInfo.AdminInfo.Password = Password
+        Dim view As FDeviceView = Assert.IsType(Of FDeviceView)(plugin.GetDeviceInfoForm())
+        m_Views.Add(view)
+        Answering(Sub()
+                      view.Show()
+                      Dim until As Date = Date.Now.AddSeconds(30)
+                      Do While view.TargetDevice Is Nothing AndAlso Date.Now < until
+                          Application.DoEvents()
+                      Loop
+                  End Sub, Sub(dialog) TypePassword(dialog))
+        Assert.NotNull(view.TargetDevice)
+        Return view
+    End Function
+
+    ''' <summary>The first load asks for the administrator password, as a user types it.</summary>
+    Private Shared Sub TypePassword(ByVal dialog As Form, Optional ByVal typed As String = Password)
+        For Each name As String In {"txtPassword_No", "txtPasswordConfirm_No"}
+            For Each box As Control In dialog.Controls.Find(name, True)
+                box.Text = typed
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action while a timer answers the modal dialog on top (the last one opened): answer(form)
+    ''' fills it in, then its default button is pressed. Returns the names of the dialogs answered.
+    ''' </summary>
+    Private Function Answering(ByVal action As Action, Optional ByVal answer As Action(Of Form) = Nothing) As List(Of String)
+        Dim asked As New List(Of String)
+        Dim pressing As New HashSet(Of Form)
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim form As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not pressing.Contains(f))
+                                   If form IsNot Nothing AndAlso form.AcceptButton IsNot Nothing AndAlso form.Enabled Then
+                                       asked.Add(form.Name)
+                                       If answer IsNot Nothing Then answer(form)
+                                       ' Pressed from the message loop, so that a dialog it opens is answered too.
+                                       form.BeginInvoke(New Action(Sub()
+                                                                       pressing.Add(form)
+                                                                       form.AcceptButton.PerformClick()
+                                                                       pressing.Remove(form)
+                                                                   End Sub))
+                                   End If
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Stop()
+            timer.Dispose()
+        End Try
+        Return asked
+    End Function
+
+    Private Shared Function Registered(ByVal abbrs As CAbbrCollection) As IEnumerable(Of String)
+        Return abbrs.Cast(Of CAbbr).Where(Function(a) a.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(a) a.Name).ToList()
+    End Function
+
+    Private Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
+        Return Assert.IsType(Of T)(Assert.Single(parent.Controls.Find(name, True)))
+    End Function
+
+    ''' <summary>Selects a node of the function tree by its node type and returns the window it shows.</summary>
+    Private Shared Function ShowFunction(ByVal view As FDeviceView, ByVal nodeType As CPelmeDorTypes.FunctionTreeNodeType, ByVal viewName As String) As Form
+        Dim tree As TreeView = Find(Of TreeView)(view, "tvwFunction")
+        tree.SelectedNode = Assert.Single(Flatten(tree.Nodes), Function(n) nodeType.Equals(n.Tag))
+        Application.DoEvents()
+        Return Assert.Single(view.MdiChildren, Function(f) f.GetType().Name = viewName)
+    End Function
+
+    Private Shared Function Flatten(ByVal nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        Return nodes.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(Flatten(n.Nodes)))
+    End Function
+
+    <Fact>
+    Public Sub FirstLoadShowsTheAddressBookWithItsAddressesUsersAndTracks()
+        Dim view As FDeviceView = Open(NewPlugin())
+
+        Assert.Equal({"Sales", "Support", "Accounts"}, Registered(view.TargetDevice.DeviceData.Address.AbbrCollection))
+        Assert.Equal({"alice", "bob"}, view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Where(Function(u) u.AuthUserSetting.UserType = "User").Select(Function(u) u.AuthUserSetting.UserName))
+        Assert.Contains("Office", view.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Select(Function(t) t.TrackSetting.TrackName))
+
+        Dim abbrView As Form = ShowFunction(view, CPelmeDorTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Assert.Equal({"Sales", "Support", "Accounts"}, Find(Of ListView)(abbrView, "lstDial").Items.Cast(Of ListViewItem).Take(3).Select(Function(i) i.SubItems(2).Text))
+        Assert.Equal({"sales@example.com", "support@example.com", "accounts@example.com"}, Find(Of ListView)(abbrView, "lstDial").Items.Cast(Of ListViewItem).Take(3).Select(Function(i) i.SubItems(4).Text))
+    End Sub
+
+    <Fact>
+    Public Sub WrongAdminPasswordIsRefused()
+        Dim plugin As CPelmeDor = NewPlugin()
+        Dim confirmed As Boolean = True
+        Answering(Sub() confirmed = plugin.ConfirmAdmin("wrong", Nothing))
+        Assert.False(confirmed)
+        Answering(Sub() confirmed = plugin.ConfirmAdmin(Password, Nothing))
+        Assert.True(confirmed)
+
+        ' The window's first load asks for the password too: a wrong one leaves it closed, empty.
+        Dim view As FDeviceView = Assert.IsType(Of FDeviceView)(plugin.GetDeviceInfoForm())
+        m_Views.Add(view)
+        Dim asked As List(Of String) = Answering(Sub()
+                                                     view.Show()
+                                                     Dim until As Date = Date.Now.AddSeconds(30)
+                                                     Do While view.Visible AndAlso Date.Now < until
+                                                         Application.DoEvents()
+                                                     Loop
+                                                 End Sub, Sub(dialog) TypePassword(dialog, "wrong"))
+        Assert.NotEmpty(asked)
+        Assert.False(view.Visible)
+        Assert.Null(view.TargetDevice)
+    End Sub
+
+    <Fact>
+    Public Sub EntryEditedInTheWindowShowsItsStatusAndWrittenIsOnTheDeviceWhenOpenedAgain()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim abbrView As Form = ShowFunction(view, CPelmeDorTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Dim list As ListView = Find(Of ListView)(abbrView, "lstDial")
+        list.SelectedItems.Clear()
+        list.Items(1).Selected = True
+        Assert.Equal({"FSingleEdit"}, Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(),
+                                                Sub(dialog) If dialog.Name = "FSingleEdit" Then Find(Of TextBox)(dialog, "txtName").Text = "Service desk"))
+        Assert.Equal({"Registered", "Update", "Registered"}, list.Items.Cast(Of ListViewItem).Take(3).Select(Function(i) i.SubItems(0).Text))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"Sales", "Service desk", "Accounts"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
+    End Sub
+
+    ''' <summary>Clicks a menu item of the window (its name is the tail of its text's resource key).</summary>
+    Private Shared Sub ClickMenu(ByVal view As FDeviceView, ByVal name As String)
+        Dim items As Func(Of ToolStripItemCollection, IEnumerable(Of ToolStripMenuItem)) = Nothing
+        items = Function(c) c.OfType(Of ToolStripMenuItem).SelectMany(Function(i) {i}.Concat(items(i.DropDownItems)))
+        Dim item As ToolStripMenuItem = Assert.Single(items(view.MainMenuStrip.Items), Function(i) i.Name = name)
+        Assert.True(item.Enabled, name & " is disabled")
+        item.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub LocalFileSavedAndOpenedAgainGivesTheSameData()
+        Dim plugin As CPelmeDor = NewPlugin()
+        Dim view As FDeviceView = Open(plugin)
+        Dim exported As String = Path.Combine(m_Folder, "exported.dat")
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, exported, CryptoKey))
+
+        Assert.True(plugin.SaveLocalFile(exported, CryptoKey, Path.Combine(m_Folder, "saved.dat"), CryptoKey))
+        Dim opened As FDeviceView = Open(NewPlugin("saved.dat"))
+        Assert.Equal({"Sales", "Support", "Accounts"}, Registered(opened.TargetDevice.DeviceData.Address.AbbrCollection))
+        Assert.Equal(view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName),
+                     opened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName))
+    End Sub
+
+    ''' <summary>Answers a file dialog (Mono's: the file name box is its editable combo box) with a path.</summary>
+    Private Shared Sub TypeFileName(ByVal dialog As Form, ByVal fileName As String)
+        For Each box As ComboBox In Flatten(dialog).OfType(Of ComboBox).Where(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+            box.Text = fileName
+        Next
+    End Sub
+
+    Private Shared Function Flatten(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(Flatten(c)))
+    End Function
+
+    <Fact>
+    Public Sub AddressBookImportedFromABackupFileWithItsKeyAndRefusedWithAWrongKey()
+        Dim plugin As CPelmeDor = NewPlugin()
+        Dim view As FDeviceView = Open(plugin)
+        Dim backup As String = Path.Combine(m_Folder, "backup.bin")
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, backup, "backup-key"))
+        Dim abbrView As Form = ShowFunction(view, CPelmeDorTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Find(Of ListView)(abbrView, "lstDial").SelectedItems.Clear()
+        Find(Of ListView)(abbrView, "lstDial").Items(1).Selected = True
+        Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(), Sub(dialog) If dialog.Name = "FSingleEdit" Then Find(Of TextBox)(dialog, "txtName").Text = "Service desk")
+
+        ' A wrong key: the file is not read, the window keeps its data.
+        Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_3_0"),
+                                                 Sub(dialog)
+                                                     TypeFileName(dialog, backup)
+                                                     If dialog.Name = "FInputCryptoKey" Then Find(Of TextBox)(dialog, "txtPassword").Text = "wrong"
+                                                 End Sub)
+        Assert.Contains("FInputCryptoKey", asked)
+        Assert.Contains("Service desk", view.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).Select(Function(a) a.Name))
+
+        ' Its key: the address book of the file is the window's again.
+        Answering(Sub() ClickMenu(view, "MenuItem_0_3_0"),
+                  Sub(dialog)
+                      TypeFileName(dialog, backup)
+                      If dialog.Name = "FInputCryptoKey" Then Find(Of TextBox)(dialog, "txtPassword").Text = "backup-key"
+                  End Sub)
+        Assert.Equal({"Sales", "Support", "Accounts"}, view.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).Where(Function(a) a.IsEntry).Select(Function(a) a.Name))
+    End Sub
+
+End Class
