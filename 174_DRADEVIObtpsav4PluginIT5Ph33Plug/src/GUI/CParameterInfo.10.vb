@@ -545,7 +545,7 @@ Namespace GUI
                         objView = Nothing
                         Return
                     Case TreeItem_ProgramKeySetting
-                        Dim objView As MdiChild.AddressSetting.MfpProgramKeySetting = Me.myAbstractMfpView(intFunctionItem)
+                        Dim objView As Object = Me.myAbstractMfpView(intFunctionItem) ' MfpProgramKeySetting: out of the build
                         objView.ReDispListView()
                         objView.GetDataCount()
                         objView = Nothing
@@ -638,16 +638,16 @@ Namespace GUI
 
             ' Unlike UpdateListViewItem, there is no Nothing check here. Both IP filtering views
             ' must already be in myAbstractMfpView before this is called.
-            Dim objIpadmission As MdiChild.AdminSetting.Network.IPFiltering.MfpAdmissionSetting _
-                = Me.myAbstractMfpView(TreeItem_IpFilterAdmission)
+            Dim objIpadmission As Object _
+                = Me.myAbstractMfpView(TreeItem_IpFilterAdmission) ' MfpAdmissionSetting: out of the build
             ' ReviewSubItem runs after the GUI is reloaded from objDeviceAdminSetting, so it works
             ' on the new values.
             objIpadmission.ResetObjectToGUI(objDeviceAdminSetting)
             objIpadmission.ReviewSubItem()
             objIpadmission = Nothing
 
-            Dim objIpRejection As MdiChild.AdminSetting.Network.IPFiltering.MfpRejectionSetting _
-                = Me.myAbstractMfpView(TreeItem_IpFilterRejection)
+            Dim objIpRejection As Object _
+                = Me.myAbstractMfpView(TreeItem_IpFilterRejection) ' MfpRejectionSetting: out of the build
             ' The rejection view gets the same setting object and the same two steps in the same
             ' order.
             objIpRejection.ResetObjectToGUI(objDeviceAdminSetting)

@@ -29,16 +29,16 @@ Partial Public Class CParameterInfo
     ''' </summary>
     Public Overloads Sub UpDateIpv6filteringTree(ByVal objDeviceAdminSetting As CDeviceAdminSetting)
 
-        Dim objPanel As GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpIPv6AdmissionSetting
-        objPanel = CType(Me.myAbstractMfpView(TreeItem_Ipv6FilterAdmission), GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpIPv6AdmissionSetting)
-        objPanel.ResetObjectToGUI(objDeviceAdminSetting)
-        objPanel.ReviewSubItem()
+        Dim objPanel As Object ' MfpIPv6AdmissionSetting: out of the build
+        objPanel = Me.myAbstractMfpView(TreeItem_Ipv6FilterAdmission)
+        CallByName(objPanel, "ResetObjectToGUI", CallType.Method, objDeviceAdminSetting)
+        CallByName(objPanel, "ReviewSubItem", CallType.Method)
         objPanel = Nothing
 
-        Dim objPanel2 As GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpIPv6RejectionSetting
-        objPanel2 = CType(Me.myAbstractMfpView(TreeItem_Ipv6FilterRejection), GUI.MdiChild.AdminSetting.Network.IPFiltering.MfpIPv6RejectionSetting)
-        objPanel2.ResetObjectToGUI(objDeviceAdminSetting)
-        objPanel2.ReviewSubItem()
+        Dim objPanel2 As Object ' MfpIPv6RejectionSetting: out of the build
+        objPanel2 = Me.myAbstractMfpView(TreeItem_Ipv6FilterRejection)
+        CallByName(objPanel2, "ResetObjectToGUI", CallType.Method, objDeviceAdminSetting)
+        CallByName(objPanel2, "ReviewSubItem", CallType.Method)
         objPanel2 = Nothing
 
     End Sub
@@ -51,9 +51,9 @@ Partial Public Class CParameterInfo
         If Not (Me.myAbstractMfpView(TreeItem_DistributedScan) Is Nothing) Then
 
 
-            Dim objPanel As GUI.MdiChild.AdminSetting.Network.MfpDistributedScanSetting
-            objPanel = CType(Me.myAbstractMfpView(TreeItem_DistributedScan), GUI.MdiChild.AdminSetting.Network.MfpDistributedScanSetting)
-            objPanel.SetControlEnable()
+            Dim objPanel As Object ' MfpDistributedScanSetting: out of the build
+            objPanel = Me.myAbstractMfpView(TreeItem_DistributedScan)
+            CallByName(objPanel, "SetControlEnable", CallType.Method)
             objPanel = Nothing
 
         End If
@@ -67,9 +67,9 @@ Partial Public Class CParameterInfo
         If Not (Me.myAbstractMfpView(TreeItem_DpwsExtension) Is Nothing) Then
 
 
-            Dim objPanel As GUI.MdiChild.AdminSetting.Network.MfpDpwsExtensionSetting
-            objPanel = CType(Me.myAbstractMfpView(TreeItem_DpwsExtension), GUI.MdiChild.AdminSetting.Network.MfpDpwsExtensionSetting)
-            objPanel.SetControlEnable()
+            Dim objPanel As Object ' MfpDpwsExtensionSetting: out of the build
+            objPanel = Me.myAbstractMfpView(TreeItem_DpwsExtension)
+            CallByName(objPanel, "SetControlEnable", CallType.Method)
             objPanel = Nothing
 
         End If
@@ -82,9 +82,9 @@ Partial Public Class CParameterInfo
 
         If Not (Me.myAbstractMfpView(TreeItem_AuthLdapServerSetting) Is Nothing) Then
 
-            Dim objPanel As GUI.MdiChild.AuthSetting.MfpAuthLdapServerSetting
-            objPanel = CType(Me.myAbstractMfpView(TreeItem_AuthLdapServerSetting), GUI.MdiChild.AuthSetting.MfpAuthLdapServerSetting)
-            objPanel.Refresh2Temp()
+            Dim objPanel As Object ' MfpAuthLdapServerSetting: out of the build
+            objPanel = Me.myAbstractMfpView(TreeItem_AuthLdapServerSetting)
+            CallByName(objPanel, "Refresh2Temp", CallType.Method)
             objPanel = Nothing
 
         End If
@@ -94,9 +94,9 @@ Partial Public Class CParameterInfo
 
         If Not (Me.myAbstractMfpView(TreeItem_AuthLdapServerSetting) Is Nothing) Then
 
-            Dim objPanel As GUI.MdiChild.AuthSetting.MfpAuthLdapServerSetting
-            objPanel = CType(Me.myAbstractMfpView(TreeItem_AuthLdapServerSetting), GUI.MdiChild.AuthSetting.MfpAuthLdapServerSetting)
-            objPanel.SetEnabled()
+            Dim objPanel As Object ' MfpAuthLdapServerSetting: out of the build
+            objPanel = Me.myAbstractMfpView(TreeItem_AuthLdapServerSetting)
+            CallByName(objPanel, "SetEnabled", CallType.Method)
             objPanel = Nothing
 
         End If
@@ -110,9 +110,9 @@ Partial Public Class CParameterInfo
 
         If Not (Me.myAbstractMfpView(TreeItem_PrintEasyAuthentication) Is Nothing) Then
 
-            Dim objPanel As GUI.MdiChild.AuthSetting.MfpPrintEasyAuthentication
-            objPanel = CType(Me.myAbstractMfpView(TreeItem_PrintEasyAuthentication), GUI.MdiChild.AuthSetting.MfpPrintEasyAuthentication)
-            objPanel.Refresh2Temp()
+            Dim objPanel As Object ' MfpPrintEasyAuthentication: out of the build
+            objPanel = Me.myAbstractMfpView(TreeItem_PrintEasyAuthentication)
+            CallByName(objPanel, "Refresh2Temp", CallType.Method)
             objPanel = Nothing
 
         End If
@@ -122,9 +122,9 @@ Partial Public Class CParameterInfo
 
         If Not (Me.myAbstractMfpView(TreeItem_PrintEasyAuthentication) Is Nothing) Then
 
-            Dim objPanel As GUI.MdiChild.AuthSetting.MfpPrintEasyAuthentication
-            objPanel = CType(Me.myAbstractMfpView(TreeItem_PrintEasyAuthentication), GUI.MdiChild.AuthSetting.MfpPrintEasyAuthentication)
-            objPanel.SetEnabled()
+            Dim objPanel As Object ' MfpPrintEasyAuthentication: out of the build
+            objPanel = Me.myAbstractMfpView(TreeItem_PrintEasyAuthentication)
+            CallByName(objPanel, "SetEnabled", CallType.Method)
             objPanel = Nothing
 
         End If

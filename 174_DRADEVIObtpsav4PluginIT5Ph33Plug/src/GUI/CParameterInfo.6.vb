@@ -297,7 +297,7 @@ Namespace GUI
         Public Sub updateMfpAuthLdapCardInformationWriteSetting()
             ' The view is refreshed only when its slot has been created.
             If myAbstractMfpView(TreeItem_AuthLdapCardInformationWriteSetting) Is Nothing = False Then
-                CType(myAbstractMfpView(TreeItem_AuthLdapCardInformationWriteSetting), Plugin.IT5Ph33Plugin.GUI.MdiChild.AuthSetting.MfpAuthLdapCardInformationWriteSetting).Refrash()
+                CObj(myAbstractMfpView(TreeItem_AuthLdapCardInformationWriteSetting)).Refrash() ' MfpAuthLdapCardInformationWriteSetting: out of the build
             End If
         End Sub
         ''' <summary>
@@ -490,13 +490,13 @@ Namespace GUI
 
             '管理者情報の書き込み項目ごとに書き込み可能なコントロールを作成する
             If myAbstractMfpView(TreeItem_PowerManageRoot) Is Nothing = False Then
-                Call CType(myAbstractMfpView(TreeItem_PowerManageRoot), Plugin.IT5Ph33Plugin.GUI.MdiChild.AdminSetting.MfpPawerManageInfo).ReviewSubItem()
+                Call CObj(myAbstractMfpView(TreeItem_PowerManageRoot)).ReviewSubItem() ' MfpPawerManageInfo: out of the build
             End If
             If myAbstractMfpView(TreeItem_IpFilterRoot) Is Nothing = False Then
-                CType(myAbstractMfpView(TreeItem_IpFilterRoot), Plugin.IT5Ph33Plugin.GUI.MdiChild.AdminSetting.Network.MfpIPFilteringInfo).ReviewSubItem()
+                CObj(myAbstractMfpView(TreeItem_IpFilterRoot)).ReviewSubItem() ' MfpIPFilteringInfo: out of the build
             End If
             If myAbstractMfpView(TreeItem_Ipv6FilterRoot) Is Nothing = False Then
-                CType(myAbstractMfpView(TreeItem_Ipv6FilterRoot), Plugin.IT5Ph33Plugin.GUI.MdiChild.AdminSetting.Network.MfpIPv6FilteringInfo).ReviewSubItem()
+                CObj(myAbstractMfpView(TreeItem_Ipv6FilterRoot)).ReviewSubItem() ' MfpIPv6FilteringInfo: out of the build
             End If
         End Sub
 

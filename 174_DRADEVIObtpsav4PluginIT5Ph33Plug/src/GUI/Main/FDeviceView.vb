@@ -204,6 +204,11 @@ Namespace GUI.Main
             Select Case nodeType
                 Case CIT5Ph33PluginTypes.FunctionTreeNodeType.DeviceSystemType, _
                      CIT5Ph33PluginTypes.FunctionTreeNodeType.DeviceCounterType, _
+                     CIT5Ph33PluginTypes.FunctionTreeNodeType.AuthAccountType, _
+                     CIT5Ph33PluginTypes.FunctionTreeNodeType.AuthUserType, _
+                     CIT5Ph33PluginTypes.FunctionTreeNodeType.AddressRootType, _
+                     CIT5Ph33PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, _
+                     CIT5Ph33PluginTypes.FunctionTreeNodeType.AddressGroupType, _
                      CIT5Ph33PluginTypes.FunctionTreeNodeType.BoxList
                     Return True
             End Select
@@ -218,6 +223,16 @@ Namespace GUI.Main
                     Return New MdiChild.DeviceInfo.MfpDeviceInfo(info, device, m_ParameterInfo)
                 Case CIT5Ph33PluginTypes.FunctionTreeNodeType.DeviceCounterType
                     Return New MdiChild.DeviceInfo.MfpCounterInfo(info, device, m_ParameterInfo)
+                Case CIT5Ph33PluginTypes.FunctionTreeNodeType.AuthAccountType
+                    Return New MdiChild.AuthSetting.MfpTrackSetting(info, device, m_ParameterInfo)
+                Case CIT5Ph33PluginTypes.FunctionTreeNodeType.AuthUserType
+                    Return New MdiChild.AuthSetting.MfpUserSetting(info, device, m_ParameterInfo)
+                Case CIT5Ph33PluginTypes.FunctionTreeNodeType.AddressRootType
+                    Return New MdiChild.AddressSetting.MfpAddressInfo(info, device, m_ParameterInfo)
+                Case CIT5Ph33PluginTypes.FunctionTreeNodeType.AddressSpeedDialType
+                    Return New MdiChild.AddressSetting.MfpAbbrSetting(info, device, m_ParameterInfo)
+                Case CIT5Ph33PluginTypes.FunctionTreeNodeType.AddressGroupType
+                    Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
                 Case CIT5Ph33PluginTypes.FunctionTreeNodeType.BoxList
                     Return New MdiChild.BoxInfo.MfpBoxList(info, device, m_ParameterInfo)
             End Select

@@ -1,0 +1,83 @@
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
+
+Namespace GUI.MdiChild.AddressSetting
+    ''' <summary>
+    ''' The speed-dial list of the address book: one row per registered entry; Delete marks the
+    ''' selected entries deleted (the speed-dial editor is held nowhere in this part).
+    ''' </summary>
+    Public Class MfpAbbrSetting
+        Inherits AbstractMfpView
+
+        Friend ToolTip1 As New ToolTip
+        Friend pnlTitle As New Panel With {.Name = "pnlTitle", .Dock = DockStyle.Top, .Height = 28}
+        Friend lblTitle As New Label With {.Name = "lblTitle", .Left = 8, .Top = 6, .AutoSize = True}
+        Friend lblDialItemCount As New Label With {.Name = "lblDialItemCount", .Left = 300, .Top = 6, .AutoSize = True}
+        Friend WithEvents lstAbbr As New ListView With {.Name = "lstAbbr", .Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True, .HideSelection = False}
+        Friend pnlButton As New Panel With {.Name = "pnlButton", .Dock = DockStyle.Bottom, .Height = 36}
+        Friend WithEvents btnDelete_Acs As New Button With {.Name = "btnDelete_Acs", .Left = 8, .Top = 6, .Width = 100}
+
+        Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As DataObjectV67.CDevice, ByVal _ParameterInfo As CParameterInfo)
+            MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)
+            pnlTitle.Controls.AddRange(New Control() {lblTitle, lblDialItemCount})
+            pnlButton.Controls.Add(btnDelete_Acs)
+            Me.Controls.AddRange(New Control() {lstAbbr, pnlTitle, pnlButton})
+            CFormUtility.SetControlStyle(Me, ToolTip1)
+            Utility.CAbbr.ResetListColumns(Utility.CAbbr.CreateListColumns(), lstAbbr)
+            DispListView()
+        End Sub
+
+        Private ReadOnly Property AbbrCollection() As DataObjectV67.Device.Address.CAbbrCollection
+            Get
+                Return m_DeviceInfo.DeviceData.Address.AbbrCollection
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Rebuilds the rows from the device data; a row's Tag is its index in the collection.
+        ''' </summary>
+        Public Sub DispListView()
+            lstAbbr.BeginUpdate()
+            lstAbbr.Items.Clear()
+            For i As Integer = 0 To AbbrCollection.Count - 1
+                Dim objAbbr As DataObjectV67.Device.Address.CAbbr = AbbrCollection(i)
+                If objAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered OrElse objAbbr.EditFlag = CEnumDefine.EEditFlag.Deleted Then Continue For
+                Dim item As New ListViewItem(m_ParameterInfo.GetStatusMessage(objAbbr.EditFlag)) With {.Tag = i}
+                item.SubItems.Add(objAbbr.AbbrNo)
+                item.SubItems.Add(objAbbr.Name)
+                item.SubItems.Add(m_ParameterInfo.GetSendModeNameSpeedDial(objAbbr.SendConfiguration.AddressInfo.SendMode))
+                item.SubItems.Add(m_ParameterInfo.GetAddressPhone(objAbbr.SendConfiguration.AddressInfo))
+                item.SubItems.Add(objAbbr.WellUse)
+                item.SubItems.Add(objAbbr.SearchKey)
+                lstAbbr.Items.Add(item)
+            Next
+            lstAbbr.EndUpdate()
+            lblDialItemCount.Text = GetDataCount().ToString()
+        End Sub
+
+        ''' <summary>The count of registered speed dials.</summary>
+        Public Function GetDataCount() As Integer
+            Dim intEntry, intEmpty, intError As Integer
+            Utility.CAbbr.DataCount(AbbrCollection, intEntry, intEmpty, intError)
+            Return intEntry
+        End Function
+
+        Public Sub SetButtonsEnabled()
+            btnDelete_Acs.Enabled = lstAbbr.SelectedItems.Count > 0
+        End Sub
+
+        Private Sub lstAbbr_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles lstAbbr.SelectedIndexChanged
+            SetButtonsEnabled()
+        End Sub
+
+        Private Sub btnDelete_Acs_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDelete_Acs.Click
+            For Each item As ListViewItem In lstAbbr.SelectedItems
+                AbbrCollection(CInt(item.Tag)).EditFlag = CEnumDefine.EEditFlag.Deleted
+            Next
+            DispListView()
+            m_ParameterInfo.UpdateTree(m_DeviceInfo)
+        End Sub
+
+    End Class
+End Namespace

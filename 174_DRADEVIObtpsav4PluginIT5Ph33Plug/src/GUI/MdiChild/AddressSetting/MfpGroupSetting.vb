@@ -1,0 +1,79 @@
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
+
+Namespace GUI.MdiChild.AddressSetting
+    ''' <summary>
+    ''' The group list of the address book: one row per registered group; Delete marks the
+    ''' selected groups deleted (the group editor is held nowhere in this part).
+    ''' </summary>
+    Public Class MfpGroupSetting
+        Inherits AbstractMfpView
+
+        Friend ToolTip1 As New ToolTip
+        Friend pnlTitle As New Panel With {.Name = "pnlTitle", .Dock = DockStyle.Top, .Height = 28}
+        Friend Label3 As New Label With {.Name = "Label3", .Left = 8, .Top = 6, .AutoSize = True}
+        Friend lblGroupItemCount As New Label With {.Name = "lblGroupItemCount", .Left = 300, .Top = 6, .AutoSize = True}
+        Friend WithEvents lstGroup As New ListView With {.Name = "lstGroup", .Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True, .HideSelection = False}
+        Friend pnlButton As New Panel With {.Name = "pnlButton", .Dock = DockStyle.Bottom, .Height = 36}
+        Friend WithEvents btnDelete_Acs As New Button With {.Name = "btnDelete_Acs", .Left = 8, .Top = 6, .Width = 100}
+
+        Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As DataObjectV67.CDevice, ByVal _ParameterInfo As CParameterInfo)
+            MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)
+            pnlTitle.Controls.AddRange(New Control() {Label3, lblGroupItemCount})
+            pnlButton.Controls.Add(btnDelete_Acs)
+            Me.Controls.AddRange(New Control() {lstGroup, pnlTitle, pnlButton})
+            CFormUtility.SetControlStyle(Me, ToolTip1)
+            Utility.CGroupAbbr.ResetListColumns(Utility.CGroupAbbr.CreateListColumns(), lstGroup)
+            ReDispListView()
+        End Sub
+
+        Private ReadOnly Property GroupCollection() As DataObjectV67.Device.Address.CGroupAbbrCollection
+            Get
+                Return m_DeviceInfo.DeviceData.Address.GroupAbbrCollection
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Rebuilds the rows from the device data; a row's Tag is its index in the collection.
+        ''' </summary>
+        Public Sub ReDispListView()
+            lstGroup.BeginUpdate()
+            lstGroup.Items.Clear()
+            For i As Integer = 0 To GroupCollection.Count - 1
+                Dim objGroup As DataObjectV67.Device.Address.CGroupAbbr = GroupCollection(i)
+                If objGroup.EditFlag = CEnumDefine.EEditFlag.NotRegistered OrElse objGroup.EditFlag = CEnumDefine.EEditFlag.Deleted Then Continue For
+                Dim item As New ListViewItem(m_ParameterInfo.GetStatusMessage(objGroup.EditFlag)) With {.Tag = i}
+                item.SubItems.Add(objGroup.GroupAbbrNo)
+                item.SubItems.Add(objGroup.Name)
+                lstGroup.Items.Add(item)
+            Next
+            lstGroup.EndUpdate()
+            lblGroupItemCount.Text = GetDataCount().ToString()
+        End Sub
+
+        ''' <summary>The count of registered groups.</summary>
+        Public Function GetDataCount() As Integer
+            Dim intEntry, intEmpty, intError As Integer
+            Utility.CGroupAbbr.DataCount(GroupCollection, intEntry, intEmpty, intError)
+            Return intEntry
+        End Function
+
+        Public Sub SetButtonsEnabled()
+            btnDelete_Acs.Enabled = lstGroup.SelectedItems.Count > 0
+        End Sub
+
+        Private Sub lstGroup_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles lstGroup.SelectedIndexChanged
+            SetButtonsEnabled()
+        End Sub
+
+        Private Sub btnDelete_Acs_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDelete_Acs.Click
+            For Each item As ListViewItem In lstGroup.SelectedItems
+                GroupCollection(CInt(item.Tag)).EditFlag = CEnumDefine.EEditFlag.Deleted
+            Next
+            ReDispListView()
+            m_ParameterInfo.UpdateTree(m_DeviceInfo)
+        End Sub
+
+    End Class
+End Namespace

@@ -1,0 +1,76 @@
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
+
+Namespace GUI.MdiChild.AuthSetting
+    ''' <summary>
+    ''' The account-track list of the authentication settings: one row per registered track
+    ''' (its password masked first where the device counts by password); Delete marks the
+    ''' selected tracks deleted (the track editor is held nowhere in this part).
+    ''' </summary>
+    Public Class MfpTrackSetting
+        Inherits AbstractMfpView
+
+        Friend ToolTip1 As New ToolTip
+        Friend pnlTitle As New Panel With {.Name = "pnlTitle", .Dock = DockStyle.Top, .Height = 28}
+        Friend lblTitle As New Label With {.Name = "lblTitle", .Left = 8, .Top = 6, .AutoSize = True}
+        Friend lblTrackItemCount As New Label With {.Name = "lblTrackItemCount", .Left = 300, .Top = 6, .AutoSize = True}
+        Friend WithEvents lstTrack As New ListView With {.Name = "lstTrack", .Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True, .HideSelection = False}
+        Friend pnlButton As New Panel With {.Name = "pnlButton", .Dock = DockStyle.Bottom, .Height = 36}
+        Friend WithEvents btnDelete_Acs As New Button With {.Name = "btnDelete_Acs", .Left = 8, .Top = 6, .Width = 100}
+
+        Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As DataObjectV67.CDevice, ByVal _ParameterInfo As CParameterInfo)
+            MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)
+            pnlTitle.Controls.AddRange(New Control() {lblTitle, lblTrackItemCount})
+            pnlButton.Controls.Add(btnDelete_Acs)
+            Me.Controls.AddRange(New Control() {lstTrack, pnlTitle, pnlButton})
+            CFormUtility.SetControlStyle(Me, ToolTip1)
+            DispListView()
+        End Sub
+
+        Private ReadOnly Property TrackCollection() As DataObjectV67.Device.UserAuth.CTrackInfoCollection
+            Get
+                Return m_DeviceInfo.DeviceData.Authentication.TrackCollection
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Rebuilds the columns (they depend on the track type) and the rows (status, track name)
+        ''' from the device data; a row's Tag is its index in the collection.
+        ''' </summary>
+        Public Sub DispListView()
+            Dim blnPassword As Boolean = m_ParameterInfo.IsTrackTypePassword(m_DeviceInfo)
+            Utility.CTrack.ResetListColumns(Utility.CTrack.CreateListColumns(blnPassword, m_DeviceInfo.IsMonoMachine), lstTrack)
+            lstTrack.BeginUpdate()
+            For i As Integer = 0 To TrackCollection.Count - 1
+                Dim objTrack As DataObjectV67.Device.UserAuth.CTrackInfo = TrackCollection(i)
+                If objTrack.EditFlag = CEnumDefine.EEditFlag.NotRegistered OrElse objTrack.EditFlag = CEnumDefine.EEditFlag.Deleted Then Continue For
+                Dim item As New ListViewItem(m_ParameterInfo.GetStatusMessage(objTrack.EditFlag)) With {.Tag = i}
+                If blnPassword Then item.SubItems.Add(New String("*"c, Len(objTrack.TrackSetting.TrackPassword)))
+                item.SubItems.Add(objTrack.TrackSetting.TrackName)
+                lstTrack.Items.Add(item)
+            Next
+            lstTrack.EndUpdate()
+            Dim intMax, intEntry, intEmpty, intError As Integer
+            Utility.CTrack.DataCount(m_DeviceInfo.DeviceData.Authentication, intMax, intEntry, intEmpty, intError)
+            lblTrackItemCount.Text = intEntry.ToString() & " / " & intMax.ToString()
+        End Sub
+
+        Public Sub SetButtonsEnabled()
+            btnDelete_Acs.Enabled = lstTrack.SelectedItems.Count > 0
+        End Sub
+
+        Private Sub lstTrack_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles lstTrack.SelectedIndexChanged
+            SetButtonsEnabled()
+        End Sub
+
+        Private Sub btnDelete_Acs_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDelete_Acs.Click
+            For Each item As ListViewItem In lstTrack.SelectedItems
+                TrackCollection(CInt(item.Tag)).EditFlag = CEnumDefine.EEditFlag.Deleted
+            Next
+            DispListView()
+            m_ParameterInfo.UpdateTree(m_DeviceInfo)
+        End Sub
+
+    End Class
+End Namespace

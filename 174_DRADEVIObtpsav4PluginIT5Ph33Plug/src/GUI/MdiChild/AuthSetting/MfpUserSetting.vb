@@ -1,0 +1,74 @@
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
+
+Namespace GUI.MdiChild.AuthSetting
+    ''' <summary>
+    ''' The user list of the authentication settings: one row per registered user; Delete marks
+    ''' the selected users deleted (the user editor is held nowhere in this part).
+    ''' </summary>
+    Public Class MfpUserSetting
+        Inherits AbstractMfpView
+
+        Friend ToolTip1 As New ToolTip
+        Friend pnlTitle As New Panel With {.Name = "pnlTitle", .Dock = DockStyle.Top, .Height = 28}
+        Friend lblTitle As New Label With {.Name = "lblTitle", .Left = 8, .Top = 6, .AutoSize = True}
+        Friend lblUserItemCount As New Label With {.Name = "lblUserItemCount", .Left = 300, .Top = 6, .AutoSize = True}
+        Friend WithEvents lstUser As New ListView With {.Name = "lstUser", .Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True, .HideSelection = False}
+        Friend pnlButton As New Panel With {.Name = "pnlButton", .Dock = DockStyle.Bottom, .Height = 36}
+        Friend WithEvents btnDelete_Acs As New Button With {.Name = "btnDelete_Acs", .Left = 8, .Top = 6, .Width = 100}
+
+        Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As DataObjectV67.CDevice, ByVal _ParameterInfo As CParameterInfo)
+            MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)
+            pnlTitle.Controls.AddRange(New Control() {lblTitle, lblUserItemCount})
+            pnlButton.Controls.Add(btnDelete_Acs)
+            Me.Controls.AddRange(New Control() {lstUser, pnlTitle, pnlButton})
+            CFormUtility.SetControlStyle(Me, ToolTip1)
+            Utility.CUser.ResetListColumns(Utility.CUser.CreateListColumns(m_DeviceInfo.IsMonoMachine), lstUser)
+            DispListView()
+        End Sub
+
+        Private ReadOnly Property UserCollection() As DataObjectV67.Device.UserAuth.CUserInfoCollection
+            Get
+                Return m_DeviceInfo.DeviceData.Authentication.UserCollection
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Rebuilds the rows (status, user name) from the device data; a row's Tag is its index in
+        ''' the collection.
+        ''' </summary>
+        Public Sub DispListView()
+            lstUser.BeginUpdate()
+            lstUser.Items.Clear()
+            For i As Integer = 0 To UserCollection.Count - 1
+                Dim objUser As DataObjectV67.Device.UserAuth.CUserInfo = UserCollection(i)
+                If objUser.EditFlag = CEnumDefine.EEditFlag.NotRegistered OrElse objUser.EditFlag = CEnumDefine.EEditFlag.Deleted Then Continue For
+                Dim item As New ListViewItem(m_ParameterInfo.GetStatusMessage(objUser.EditFlag)) With {.Tag = i}
+                item.SubItems.Add(objUser.AuthUserSetting.UserName)
+                lstUser.Items.Add(item)
+            Next
+            lstUser.EndUpdate()
+            Dim intMax, intEntry, intEmpty, intError As Integer
+            Utility.CUser.DataCount(m_DeviceInfo.DeviceData.Authentication, intMax, intEntry, intEmpty, intError)
+            lblUserItemCount.Text = intEntry.ToString() & " / " & intMax.ToString()
+        End Sub
+
+        Public Sub SetButtonsEnabled()
+            btnDelete_Acs.Enabled = lstUser.SelectedItems.Count > 0
+        End Sub
+
+        Private Sub lstUser_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles lstUser.SelectedIndexChanged
+            SetButtonsEnabled()
+        End Sub
+
+        Private Sub btnDelete_Acs_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDelete_Acs.Click
+            For Each item As ListViewItem In lstUser.SelectedItems
+                UserCollection(CInt(item.Tag)).EditFlag = CEnumDefine.EEditFlag.Deleted
+            Next
+            DispListView()
+            m_ParameterInfo.UpdateTree(m_DeviceInfo)
+        End Sub
+
+    End Class
+End Namespace
