@@ -188,9 +188,10 @@ Namespace GUI.Main
                     parent.Nodes.Add(node)
                 End If
             Next
-            ' Roots without a child that has a window are dropped.
+            ' Roots without a child that has a window are dropped; the admin root stays, as the
+            ' admin settings' state is read through its node (CParameterInfo.UpdateAdminTree).
             For Each root As TreeNode In tvwFunction.Nodes.Cast(Of TreeNode).ToList()
-                If root.Nodes.Count = 0 AndAlso Not HasView(CType(root.Tag, CIT5Ph33PluginTypes.FunctionTreeNodeType)) Then
+                If root.Nodes.Count = 0 AndAlso Not HasView(CType(root.Tag, CIT5Ph33PluginTypes.FunctionTreeNodeType)) AndAlso root IsNot m_ParameterInfo.FunctionNodeArray(CParameterInfo.TreeItem_AdminSetting) Then
                     m_ParameterInfo.FunctionNodeArray(Array.IndexOf(m_ParameterInfo.FunctionValueArray, root.Tag)) = Nothing
                     root.Remove()
                 End If
