@@ -149,6 +149,8 @@ Public Class Plugin174Tests
         Dim confirmed As Boolean = True
         Answering(Sub() confirmed = plugin.ConfirmAdmin("wrong", Nothing))
         Assert.False(confirmed)
+        Answering(Sub() confirmed = plugin.ConfirmAdmin(Password, Nothing))
+        Assert.True(confirmed)
 
         ' The window's first load asks for the password too: a wrong one leaves it closed, empty.
         Dim view As FDeviceView = Assert.IsType(Of FDeviceView)(plugin.GetDeviceInfoForm())
