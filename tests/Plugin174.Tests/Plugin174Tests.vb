@@ -138,6 +138,7 @@ Public Class Plugin174Tests
         Assert.Equal({"Sales", "Support", "Accounts"}, Registered(view.TargetDevice.DeviceData.Address.AbbrCollection))
         Dim abbrView As Form = ShowFunction(view, CIT5Ph33PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
         Assert.Equal({"Sales", "Support", "Accounts"}, Column(Find(Of ListView)(abbrView, "lstAbbr"), 2))
+        Assert.Equal({"sales@example.com", "support@example.com", "accounts@example.com"}, Column(Find(Of ListView)(abbrView, "lstAbbr"), 4))
         Dim userView As Form = ShowFunction(view, CIT5Ph33PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
         Assert.Contains("alice", Column(Find(Of ListView)(userView, "lstUser"), 1))
         Assert.Contains("bob", Column(Find(Of ListView)(userView, "lstUser"), 1))
