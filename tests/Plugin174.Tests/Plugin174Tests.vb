@@ -28,6 +28,17 @@ Public Class Plugin174Tests
         m_Device.Start(0)
     End Sub
 
+    ''' <summary>The stand-in again with account tracks on (device-v67.xml has users only, track mode None).</summary>
+    Private Sub WithTracks()
+        m_Device.Stop()
+        Dim data As New Xml.XmlDocument
+        data.Load(Path.Combine(m_Folder, "device.xml"))
+        data.SelectSingleNode("//AuthSetting/TrackMode/*[local-name()='TrackType']").InnerText = "OnWithUserAuthentication"
+        data.Save(Path.Combine(m_Folder, "device.xml"))
+        m_Device = New OpenApiDevice.DeviceServer(Path.Combine(m_Folder, "device.xml"))
+        m_Device.Start(0)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each view As Form In m_Views
             view.Dispose()
@@ -132,7 +143,8 @@ Public Class Plugin174Tests
     End Function
 
     <Fact>
-    Public Sub FirstLoadShowsTheAddressBookAndUsers()
+    Public Sub FirstLoadShowsTheAddressBookUsersAndTracks()
+        WithTracks()
         Dim view As FDeviceView = Open(NewPlugin())
 
         Assert.Equal({"Sales", "Support", "Accounts"}, Registered(view.TargetDevice.DeviceData.Address.AbbrCollection))
@@ -142,6 +154,8 @@ Public Class Plugin174Tests
         Dim userView As Form = ShowFunction(view, CIT5Ph33PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
         Assert.Contains("alice", Column(Find(Of ListView)(userView, "lstUser"), 1))
         Assert.Contains("bob", Column(Find(Of ListView)(userView, "lstUser"), 1))
+        Dim trackView As Form = ShowFunction(view, CIT5Ph33PluginTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
+        Assert.Equal({"Office", "Lab"}, Column(Find(Of ListView)(trackView, "lstTrack"), 1))
     End Sub
 
     <Fact>
