@@ -184,6 +184,7 @@ Public Class Plugin174Tests
 
     <Fact>
     Public Sub EntryDeletedInTheWindowIsWrittenAndGoneWhenOpenedAgain()
+        WithTracks()
         Dim view As FDeviceView = Open(NewPlugin())
         Dim abbrView As Form = ShowFunction(view, CIT5Ph33PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
         Find(Of ListView)(abbrView, "lstAbbr").Items(1).Selected = True
