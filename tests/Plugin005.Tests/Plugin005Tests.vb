@@ -32,8 +32,11 @@ Public Class Plugin005Tests
         Directory.Delete(m_Folder, True)
     End Sub
 
-    ''' <summary>The plug-in set up as the program sets it up for a device it opens: the address book and the users and tracks are read.</summary>
-    Private Function Prepare(Of T As PluginDefine.AbstractDevicePlugin)(ByVal plugin As T) As T
+    ''' <summary>
+    ''' The plug-in set up as the program sets it up for a device it opens: the address book and the users and
+    ''' tracks are read, unless every function is, as 042's device list gives them (CConverter.BeanToDeviceManagement).
+    ''' </summary>
+    Private Function Prepare(Of T As PluginDefine.AbstractDevicePlugin)(ByVal plugin As T, Optional ByVal everyFunction As Boolean = False) As T
         plugin.DataFolderPath = m_Folder & Path.DirectorySeparatorChar
         plugin.LogFolderPath = m_Folder
         plugin.HelpFolderPath = m_Folder
@@ -41,6 +44,10 @@ Public Class Plugin005Tests
         plugin.MessageBoxTitle = "Plugin005Tests"
         Dim dmi As New CDeviceManagementInfo With {.HostAddress = "127.0.0.1:" & m_Device.Port, .RegisterName = "stand-in"}
         For Each func As PluginDefine.CEnumDefine.EFunction In [Enum].GetValues(GetType(PluginDefine.CEnumDefine.EFunction)).Cast(Of PluginDefine.CEnumDefine.EFunction).Distinct()
+            If everyFunction Then
+                dmi.LoadConfigList.Add(New CLoadConfig(func) With {.CanOperate = plugin.CanOperateFunctionEx(func, dmi.SysObjectId) OrElse plugin.CanOperateFunction(func, dmi.SysObjectId)})
+                Continue For
+            End If
             Dim config As New CLoadConfig(func)
             config.DoLoad = (func = PluginDefine.CEnumDefine.EFunction.Address OrElse func = PluginDefine.CEnumDefine.EFunction.AuthorityGroup OrElse func = PluginDefine.CEnumDefine.EFunction.UserAuth)
             config.DoWrite = config.DoLoad
@@ -83,8 +90,8 @@ Public Class Plugin005Tests
 
     <Fact>
     Public Sub FirstLoadShowsTheAddressBookUsersAndTracksInTheDeviceWindowOfEach()
-        Dim viewA As Form = Open(Prepare(New CCtrAPh10MR2Plugin))
-        Dim viewS As Form = Open(Prepare(New CCtrSPh10MR2Plugin))
+        Dim viewA As Form = Open(Prepare(New CCtrAPh10MR2Plugin, everyFunction:=True))
+        Dim viewS As Form = Open(Prepare(New CCtrSPh10MR2Plugin, everyFunction:=True))
 
         Assert.Equal({"Sales", "Support", "Accounts"}, ListedNames(viewA, CCtrAPh10MR2PluginTypes.FunctionTreeNodeType.AddressSpeedDialType))
         Assert.Equal({"alice", "bob"}, ListedNames(viewA, CCtrAPh10MR2PluginTypes.FunctionTreeNodeType.AuthUserType))
