@@ -2,6 +2,10 @@ Imports PluginDefine = DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 Imports DRADEVIO.bt.psa.v4.Plugin.CtrAPh10MR2Plugin
 Imports DRADEVIO.bt.psa.v4.Plugin.CtrSPh10MR2Plugin
+Imports DRADEVIO.bt.psa.PluginFunction
+Imports DRADEVIO.bt.psda.Core.DataContainer.BeanDefine
+Imports DRADEVIO.bt.psda.Core.DeviceManager.Utility
+Imports EFunction = DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine.EFunction
 
 ''' <summary>
 ''' Plug-ins 005 (CtrAPh10MR2) and 008 (CtrSPh10MR2), on V5.1.5s data, as the program drives them
@@ -143,6 +147,36 @@ Public Class Plugin005Tests
         Assert.True(task.ExecuteResult, task.ErrorCode.ToString())
         Assert.Equal({"alice", "bob"}, task.Device.DeviceDataB02.Authentication.UserCollection.Cast(Of DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.CUserInfo).Select(Function(u) u.AuthUserSetting.UserName))
         Assert.Equal(15, task.DeviceDataList.Length)
+    End Sub
+
+    ''' <summary>A device of the list as 042's Functions menu hands it to a wizard (FDeviceManager.RunFunction).</summary>
+    Private Shared Function MenuDevice(ByVal plugin As PluginDefine.AbstractDevicePlugin, ByVal modelName As String) As CDeviceManagementInfo
+        Dim device As New Bean("DeviceInfoBean")
+        device.SetValue("RegistrationName", modelName)
+        device.SetValue("ModelName", modelName)
+        Return CConverter.BeanToDeviceManagement(device, 0, plugin)
+    End Function
+
+    <Fact>
+    Public Sub FunctionsMenuOffersADeviceOfEachOnlyTheWizardsItsTableAllows()
+        Dim deviceA As CDeviceManagementInfo = MenuDevice(New CCtrAPh10MR2Plugin, "CtrAPh10MR2 70-series")
+        Dim deviceS As CDeviceManagementInfo = MenuDevice(New CCtrSPh10MR2Plugin, "CtrSPh10MR2")
+        ' Each device carries its table's answers: 005 allows the abbreviation settings and refuses the counter
+        ' settings, 008 allows authentication and refuses the address book.
+        Assert.True(deviceA.CanOperate(EFunction.GetAbbrSetting))
+        Assert.False(deviceA.CanOperate(EFunction.GetCounterSetting))
+        Assert.True(deviceS.CanOperate(EFunction.Auth))
+        Assert.False(deviceS.CanOperate(EFunction.Address))
+        ' Neither table allows the config file (003), bulk copy (119) or root certificates (141): no wizard offers
+        ' either device, as source or as destination.
+        For Each device As CDeviceManagementInfo In {deviceA, deviceS}
+            Assert.False(BulkConfigFileSetting.GUI.CGuiUtility.IsSourceTargetDevice(device))
+            Assert.False(BulkConfigFileSetting.GUI.CGuiUtility.IsDestinationTargetDevice(device, Nothing))
+            Assert.False(BulkCopyPlus.GUI.CGuiUtility.IsSourceTargetDevice(device))
+            Assert.False(BulkCopyPlus.GUI.CGuiUtility.IsDestinationTargetDevice(device, Nothing))
+            Assert.False(BulkRootCertificateSetting.GUI.CGuiUtility.IsSourceTargetDevice(device))
+            Assert.False(BulkRootCertificateSetting.GUI.CGuiUtility.IsDestinationTargetDevice(device, Nothing))
+        Next
     End Sub
 
 End Class
