@@ -175,7 +175,7 @@ Public Class Plugin170Tests
     End Sub
 
     <Fact>
-    Public Sub EntryEditedInTheWindowShowsItsStatusAndWrittenIsOnTheDeviceWhenOpenedAgain()
+    Public Sub EntryEditedAndEntryDeletedInTheWindowAreWrittenAndOnTheDeviceWhenOpenedAgain()
         Dim view As FDeviceView = Open(NewPlugin())
         Dim abbrView As Form = ShowFunction(view, CPelmeDorTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
         Dim list As ListView = Find(Of ListView)(abbrView, "lstDial")
@@ -184,10 +184,13 @@ Public Class Plugin170Tests
         Assert.Equal({"FSingleEdit"}, Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(),
                                                 Sub(dialog) If dialog.Name = "FSingleEdit" Then Find(Of TextBox)(dialog, "txtName").Text = "Service desk"))
         Assert.Equal({"Registered", "Update", "Registered"}, list.Items.Cast(Of ListViewItem).Take(3).Select(Function(i) i.SubItems(0).Text))
+        list.SelectedItems.Clear()
+        list.Items(2).Selected = True
+        Answering(Sub() Find(Of Button)(abbrView, "btnDelete_Acs").PerformClick())
         Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
 
         Dim reopened As FDeviceView = Open(NewPlugin())
-        Assert.Equal({"Sales", "Service desk", "Accounts"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
+        Assert.Equal({"Sales", "Service desk"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
     End Sub
 
     ''' <summary>Clicks a menu item of the window (its name is the tail of its text's resource key).</summary>

@@ -50,18 +50,18 @@ Namespace SdkLibV62.Converter
                 originalAbbr = originalAbbrList(abbrNo)
                 localAbbr = localAbbrList.Item(abbrNo)
                 Select Case localAbbr.EditFlag
-                    Case EEditFlag.Registered
+                    Case EEditFlag.NotRegistered
                         Continue For
                     ' An entry flagged E_REGIST or E_REPLACE always goes into the list, whatever
                     ' the original flag. Flags not listed here, such as E_DELETE, are skipped.
                     Case EEditFlag.Appended, EEditFlag.Modified                '登録・上書きの場合
                         '登録する
                         resultAbbrList.Add(localAbbr.Copy)
-                    Case EEditFlag.Modified                                     '変更の場合
+                    Case EEditFlag.Registered                                     '変更の場合
                         ' An E_UPDATE entry is added only when the original was E_NORMAL. If both
                         ' sides are E_UPDATE, the entry is left out here and also stays out of the
                         ' delete list, so it is neither registered nor deleted.
-                        If originalAbbr.EditFlag = EEditFlag.Registered Then      '他オブジェクトへの影響なし=選択状態でない
+                        If originalAbbr.EditFlag = EEditFlag.NotRegistered Then      '他オブジェクトへの影響なし=選択状態でない
                             '登録する
                             resultAbbrList.Add(localAbbr.Copy)
                         End If
@@ -227,13 +227,13 @@ Namespace SdkLibV62.Converter
                 originalAbbr = originalAbbrList(abbrNo)
                 localAbbr = localAbbrList(abbrNo)
                 Select Case localAbbr.EditFlag
-                    Case EEditFlag.Registered
+                    Case EEditFlag.NotRegistered
                         Continue For
                     Case EEditFlag.Appended, EEditFlag.Modified                '登録・上書きの場合
                         '登録する
                         resultAbbrList.Add(localAbbr.Copy)
-                    Case EEditFlag.Modified                                     '変更の場合
-                        If originalAbbr.EditFlag = EEditFlag.Registered Then      '他オブジェクトへの影響なし=選択状態でない
+                    Case EEditFlag.Registered                                     '変更の場合
+                        If originalAbbr.EditFlag = EEditFlag.NotRegistered Then      '他オブジェクトへの影響なし=選択状態でない
                             '登録する
                             resultAbbrList.Add(localAbbr.Copy)
                         End If
@@ -281,13 +281,13 @@ Namespace SdkLibV62.Converter
                 originalProgramKey = originalProgramKeyList.Item(keyNo)
                 localProgramKey = localProgramKeyList.Item(keyNo)
                 Select Case localProgramKey.EditFlag
-                    Case EEditFlag.Registered
+                    Case EEditFlag.NotRegistered
                         Continue For
                     Case EEditFlag.Appended, EEditFlag.Modified                '登録・上書きの場合
                         '登録する
                         resultProgramKeyList.Add(localProgramKey.Copy)
-                    Case EEditFlag.Modified                                     '変更の場合
-                        If originalProgramKey.EditFlag = EEditFlag.Registered Then      '他オブジェクトへの影響なし=選択状態でない
+                    Case EEditFlag.Registered                                     '変更の場合
+                        If originalProgramKey.EditFlag = EEditFlag.NotRegistered Then      '他オブジェクトへの影響なし=選択状態でない
                             '登録する
                             resultProgramKeyList.Add(localProgramKey.Copy)
                         End If
@@ -338,8 +338,8 @@ Namespace SdkLibV62.Converter
                     ' A local E_NORMAL counts as a deletion too, not just E_DELETE, as long as the
                     ' original was E_UPDATE. The copy taken is from the local entry, not the
                     ' original.
-                    Case EEditFlag.Deleted, EEditFlag.Registered
-                        If originalAbbr.EditFlag = EEditFlag.Modified Then
+                    Case EEditFlag.Deleted, EEditFlag.NotRegistered
+                        If originalAbbr.EditFlag = EEditFlag.Registered Then
                             '削除する
                             resultAbbrList.Add(localAbbr.Copy)
                         End If
@@ -389,8 +389,8 @@ Namespace SdkLibV62.Converter
                 originalAbbr = originalAbbrList.Item(abbrNo)
                 localAbbr = localAbbrList.Item(abbrNo)
                 Select Case localAbbr.EditFlag
-                    Case EEditFlag.Deleted, EEditFlag.Registered
-                        If originalAbbr.EditFlag = EEditFlag.Modified Then
+                    Case EEditFlag.Deleted, EEditFlag.NotRegistered
+                        If originalAbbr.EditFlag = EEditFlag.Registered Then
                             '削除する
                             resultAbbrList.Add(localAbbr.Copy)
                         End If
@@ -440,8 +440,8 @@ Namespace SdkLibV62.Converter
                 originalProgramKey = originalProgramKeyList.Item(abbrNo)
                 localProgramKey = localProgramKeyList.Item(abbrNo)
                 Select Case localProgramKey.EditFlag
-                    Case EEditFlag.Deleted, EEditFlag.Registered
-                        If originalProgramKey.EditFlag = EEditFlag.Modified Then
+                    Case EEditFlag.Deleted, EEditFlag.NotRegistered
+                        If originalProgramKey.EditFlag = EEditFlag.Registered Then
                             '削除する
                             resultProgramKeyList.Add(localProgramKey.Copy)
                         End If
@@ -471,7 +471,7 @@ Namespace SdkLibV62.Converter
             Dim ResultCollection As DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address.CAbbrCollection = New DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address.CAbbrCollection
             Dim abbrNo As Integer
             For abbrNo = 0 To _AbbrCollection.Count - 1
-                If _AbbrCollection.Item(abbrNo).EditFlag = EEditFlag.Modified Then
+                If _AbbrCollection.Item(abbrNo).EditFlag = EEditFlag.Registered Then
                     ResultCollection.Add(_AbbrCollection.Item(abbrNo).Copy)
                 End If
             Next
@@ -491,7 +491,7 @@ Namespace SdkLibV62.Converter
             Dim ResultCollection As DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address.CGroupAbbrCollection = New DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address.CGroupAbbrCollection
             Dim abbrNo As Integer
             For abbrNo = 0 To _GroupAbbrCollection.Count - 1
-                If _GroupAbbrCollection(abbrNo).EditFlag = EEditFlag.Modified Then
+                If _GroupAbbrCollection(abbrNo).EditFlag = EEditFlag.Registered Then
                     ResultCollection.Add(_GroupAbbrCollection(abbrNo).Copy)
                 End If
             Next
@@ -511,7 +511,7 @@ Namespace SdkLibV62.Converter
             Dim ResultCollection As DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address.CProgramKeyCollection = New DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address.CProgramKeyCollection
             Dim abbrNo As Integer
             For abbrNo = 0 To _ProgramKeyCollection.Count - 1
-                If _ProgramKeyCollection.Item(abbrNo).EditFlag = EEditFlag.Modified Then
+                If _ProgramKeyCollection.Item(abbrNo).EditFlag = EEditFlag.Registered Then
                     ResultCollection.Add(_ProgramKeyCollection.Item(abbrNo).Copy)
                 End If
             Next
