@@ -5,8 +5,8 @@
 ' element per message family (AppReqGet<F>, AppReqSet<F> or AppReqCreate<F>, AppReqDelete<F>,
 ' AppReqClear<F>; a Get of a list's Wrap name, AppReqGetUserBoxList, reads that list):
 '   - a setting family holds <Item Name="<RequestItem>"> elements: a Set stores its payload under
-'     the RequestItem it names ("" without one), keeping the fields of the kept setting it leaves
-'     out; a Get returns what is stored for each RequestItem;
+'     the RequestItem it names ("" without one), in the kept setting's own shape, keeping the fields
+'     of the kept setting it leaves out; a Get returns what is stored for each RequestItem;
 '   - a list family (attributes List = the entry's element, Key = its key element) holds entries:
 '     a Set adds or replaces entries by key and answers their keys (with CreateCondition/Auto it
 '     numbers them itself), a Get returns them filtered by its *ListCondition and
@@ -289,20 +289,37 @@ Public Class DeviceState
             stored.SetAttribute("Name", itemName)
             group.AppendChild(stored)
         End If
-        ' A Set changes the fields it names; the fields of the kept setting that it leaves out stay.
-        Dim keptFields As New List(Of XmlElement)(stored.ChildNodes.OfType(Of XmlElement)())
-        stored.IsEmpty = True
-        For Each element As XmlElement In Import(payload)
-            Dim before As XmlElement = keptFields.Find(Function(k) k.LocalName = element.LocalName)
-            If before IsNot Nothing AndAlso element.HasChildNodes AndAlso element.FirstChild.NodeType = XmlNodeType.Element Then
-                For Each field As XmlElement In before.ChildNodes.OfType(Of XmlElement)().ToList()
-                    If element.Item(field.LocalName) Is Nothing Then element.AppendChild(field)
-                Next
-            End If
-            stored.AppendChild(element)
-        Next
+        SetFields(stored, Import(payload))
         Return New DeviceReply
     End Function
+
+    ''' <summary>
+    ''' A Set changes the fields it names; the fields of the kept setting that it leaves out stay. A
+    ''' field the setting keeps takes the value sent in the kept field's own shape, as a device
+    ''' answers in its own names whatever namespaces the sender's serializer wrote (and the data
+    ''' file's copies of a field in several namespaces all take it); a list, a field sent more than
+    ''' once, and a field the setting does not keep are stored as sent.
+    ''' </summary>
+    Private Shared Sub SetFields(ByVal kept As XmlElement, ByVal sent As List(Of XmlElement))
+        For Each name As String In sent.Select(Function(f) f.LocalName).Distinct().ToList()
+            Dim sentFields As List(Of XmlElement) = sent.FindAll(Function(f) f.LocalName = name)
+            Dim keptFields As List(Of XmlElement) = kept.ChildNodes.OfType(Of XmlElement)().Where(Function(f) f.LocalName = name).ToList()
+            Dim keptCopies As Boolean = keptFields.Select(Function(f) f.NamespaceURI).Distinct().Count() = keptFields.Count
+            If sentFields.Count = 1 AndAlso keptFields.Count > 0 AndAlso keptCopies Then
+                Dim fields As List(Of XmlElement) = sentFields(0).ChildNodes.OfType(Of XmlElement)().ToList()
+                For Each field As XmlElement In keptFields
+                    If fields.Count = 0 Then
+                        field.InnerText = sentFields(0).InnerText
+                    Else
+                        SetFields(field, fields.Select(Function(f) CType(f.CloneNode(True), XmlElement)).ToList())
+                    End If
+                Next
+            Else
+                keptFields.ForEach(Sub(f) kept.RemoveChild(f))
+                sentFields.ForEach(Sub(f) kept.AppendChild(f))
+            End If
+        Next
+    End Sub
 
     Private Function DeleteData(ByVal family As String, ByVal message As XmlElement) As DeviceReply
         Dim payload As List(Of XmlElement) = PayloadOf(message)

@@ -169,11 +169,18 @@ Public Class Plugin035Tests
         Dim entry As CAbbr = view.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).First(Function(a) a.Name = "Support")
         entry.Name = "Service desk"
         entry.EditFlag = CEnumDefine.EEditFlag.Modified
+        ' A loaded user renamed in the users page as a user does it (its page selects the first row).
+        Dim users As ListView = Find(Of ListView)(ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting"), "lstUser")
+        users.SelectedItems.Clear()
+        users.Items(1).Selected = True
+        Answering(Sub() Find(Of Button)(users.FindForm(), "btnEdit_AcsD").PerformClick(), Sub(f) f.Controls.Find("txtUserName", True)(0).Text = "robert")
         view.SetMenuEnabled()
         Answering(Sub() Assert.True(view.WriteDevice()))
 
+        ' The write sends the auth settings too, and the device answers them when opened again.
         Dim reopened As FDeviceView = Open(NewPlugin())
         Assert.Equal({"Sales", "Service desk", "Accounts"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
+        Assert.Equal({"alice", "robert"}, UserNames(reopened))
     End Sub
 
     <Fact>

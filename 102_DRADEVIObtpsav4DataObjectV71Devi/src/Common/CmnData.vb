@@ -279,8 +279,9 @@ Namespace Common
             Failure
             EmptyPacketFilterData
             ' The states that V71's own Address, UserAuth, Box and COperationLevel classes test in
-            ' their Is* functions.
-            Edited
+            ' their Is* functions. Edited and Entry are the states SdkLib V7.1 writes under other
+            ' names (a changed entry and a new one).
+            Edited = Modified
             EditEnableScanSetting
             Deletes
             NewDelete
@@ -296,7 +297,7 @@ Namespace Common
             Updated
             ErrorDetected
             ErrorUnknownObject
-            Entry
+            Entry = Appended
             Entried
             Err_Entry
             Err_NotEntry

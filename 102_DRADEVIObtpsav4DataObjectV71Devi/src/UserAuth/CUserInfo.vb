@@ -189,12 +189,13 @@ Namespace UserAuth
         Public Function IsEntry() As Boolean
 
             Select Case Me.myEditFlag
-                ' NotEdited counts as an entry but not as edited; IsEdited lists the same flags
-                ' without it.
+                ' NotEdited and Registered (a user as SdkLib V7.1 loads it) count as entries but
+                ' not as edited; IsEdited lists the same flags without them.
                 Case Device.Common.CEnumDefine.EEditFlag.Entry, _
                     Device.Common.CEnumDefine.EEditFlag.Entried, _
                     Device.Common.CEnumDefine.EEditFlag.Edited, _
-                    Device.Common.CEnumDefine.EEditFlag.NotEdited
+                    Device.Common.CEnumDefine.EEditFlag.NotEdited, _
+                    Device.Common.CEnumDefine.EEditFlag.Registered
                     Return True
                 Case Else
                     Return False
