@@ -294,13 +294,19 @@ Public Class DeviceState
     End Function
 
     ''' <summary>
-    ''' A Set changes the fields it names; the fields of the kept setting that it leaves out stay. A
-    ''' field the setting keeps takes the value sent in the kept field's own shape, as a device
-    ''' answers in its own names whatever namespaces the sender's serializer wrote (and the data
-    ''' file's copies of a field in several namespaces all take it); a list, a field sent more than
-    ''' once, and a field the setting does not keep are stored as sent.
+    ''' A Set changes the fields it names; the fields of the kept setting that it leaves out stay
+    ''' (in the setting and in its groups; deeper down a group sent is the whole group). A field the
+    ''' setting keeps takes the value sent in the kept field's own shape, as a device answers in its
+    ''' own names whatever namespaces the sender's serializer wrote (and the data file's copies of a
+    ''' field in several namespaces all take it); a list, a field sent more than once, and a field the
+    ''' setting does not keep are stored as sent.
     ''' </summary>
-    Private Shared Sub SetFields(ByVal kept As XmlElement, ByVal sent As List(Of XmlElement))
+    Private Shared Sub SetFields(ByVal kept As XmlElement, ByVal sent As List(Of XmlElement), Optional ByVal level As Integer = 0)
+        If level > 1 Then
+            For Each field As XmlElement In kept.ChildNodes.OfType(Of XmlElement)().ToList()
+                If Not sent.Exists(Function(f) f.LocalName = field.LocalName) Then kept.RemoveChild(field)
+            Next
+        End If
         For Each name As String In sent.Select(Function(f) f.LocalName).Distinct().ToList()
             Dim sentFields As List(Of XmlElement) = sent.FindAll(Function(f) f.LocalName = name)
             Dim keptFields As List(Of XmlElement) = kept.ChildNodes.OfType(Of XmlElement)().Where(Function(f) f.LocalName = name).ToList()
@@ -311,7 +317,7 @@ Public Class DeviceState
                     If fields.Count = 0 Then
                         field.InnerText = sentFields(0).InnerText
                     Else
-                        SetFields(field, fields.Select(Function(f) CType(f.CloneNode(True), XmlElement)).ToList())
+                        SetFields(field, fields.Select(Function(f) CType(f.CloneNode(True), XmlElement)).ToList(), level + 1)
                     End If
                 Next
             Else
