@@ -169,11 +169,16 @@ Public Class Plugin035Tests
         Dim entry As CAbbr = view.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).First(Function(a) a.Name = "Support")
         entry.Name = "Service desk"
         entry.EditFlag = CEnumDefine.EEditFlag.Modified
-        ' A loaded user renamed in the users page as a user does it (its page selects the first row).
-        Dim users As ListView = Find(Of ListView)(ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting"), "lstUser")
+        ' A loaded user renamed in the users page as a user does it (the page selects the first row; a
+        ' click on a row sets the buttons).
+        Dim userView As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Dim users As ListView = Find(Of ListView)(userView, "lstUser")
         users.SelectedItems.Clear()
         users.Items(1).Selected = True
-        Answering(Sub() Find(Of Button)(users.FindForm(), "btnEdit_AcsD").PerformClick(), Sub(f) f.Controls.Find("txtUserName", True)(0).Text = "robert")
+        Dim edit As Button = Find(Of Button)(userView, "btnEdit_AcsD")
+        CObj(userView).SetButtonsEnabled()
+        Assert.True(edit.Enabled)
+        Answering(Sub() edit.PerformClick(), Sub(f) f.Controls.Find("txtUserName", True)(0).Text = "robert")
         view.SetMenuEnabled()
         Answering(Sub() Assert.True(view.WriteDevice()))
 

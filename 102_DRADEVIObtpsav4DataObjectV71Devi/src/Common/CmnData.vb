@@ -279,9 +279,8 @@ Namespace Common
             Failure
             EmptyPacketFilterData
             ' The states that V71's own Address, UserAuth, Box and COperationLevel classes test in
-            ' their Is* functions. Edited and Entry are the states SdkLib V7.1 writes under other
-            ' names (a changed entry and a new one).
-            Edited = Modified
+            ' their Is* functions.
+            Edited
             EditEnableScanSetting
             Deletes
             NewDelete
@@ -297,7 +296,7 @@ Namespace Common
             Updated
             ErrorDetected
             ErrorUnknownObject
-            Entry = Appended
+            Entry
             Entried
             Err_Entry
             Err_NotEntry
