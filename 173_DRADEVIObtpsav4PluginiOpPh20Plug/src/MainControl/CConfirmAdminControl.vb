@@ -1,6 +1,41 @@
+' Plug-ins 172, 038, 169, 170, 171 and 174 compile this file too, with IOPPH10PLUGIN, GARTALIA, GSMIOPPH10PLUGIN, PELMEDOR, ICARUSPH10PLUGIN or IT5PH33PLUGIN defined.
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+#If IOPPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV40.ComSequence.CSdkSequence
+Imports DRADEVIO.bt.psa.v4.SdkLibV40.PublicInterface
+Imports CPluginDevice = DRADEVIO.bt.psa.v4.DataObjectV40.CDevice
+Imports CPhase2Plugin = DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.CiOpPh10Plugin
+#ElseIf GARTALIA Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV42.ComSequence.CSdkSequence
+Imports DRADEVIO.bt.psa.v4.SdkLibV42.PublicInterface
+Imports CPluginDevice = DRADEVIO.bt.psa.v4.DataObjectV42.CDevice
+Imports CPhase2Plugin = DRADEVIO.bt.psa.v4.Plugin.GartaLia.CGartaLia
+#ElseIf GSMIOPPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV345.ComSequence.CSdkSequence
+Imports DRADEVIO.bt.psa.v4.SdkLibV345.PublicInterface
+Imports CPluginDevice = DRADEVIO.bt.psa.v4.DataObjectV345.CDevice
+Imports CPhase2Plugin = DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.CGsMiOpPh10Plugin
+#ElseIf PELMEDOR Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV62.ComSequence.CSdkSequence
+Imports DRADEVIO.bt.psa.v4.SdkLibV62.PublicInterface
+Imports CPluginDevice = DRADEVIO.bt.psa.v4.DataObjectV62.CDevice
+Imports CPhase2Plugin = DRADEVIO.bt.psa.v4.Plugin.PelmeDor.CPelmeDor
+#ElseIf ICARUSPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV65.ComSequence.CSdkSequence
+Imports DRADEVIO.bt.psa.v4.SdkLibV65.PublicInterface
+Imports CPluginDevice = DRADEVIO.bt.psa.v4.DataObjectV65.CDevice
+Imports CPhase2Plugin = DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.CIcarusPh10Plugin
+#ElseIf IT5PH33PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV67.ComSequence.CSdkSequence
+Imports DRADEVIO.bt.psa.v4.SdkLibV67.PublicInterface
+Imports CPluginDevice = DRADEVIO.bt.psa.v4.DataObjectV67.CDevice
+Imports CPhase2Plugin = DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.CIT5Ph33Plugin
+#Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV34.ComSequence.CSdkSequence
 Imports DRADEVIO.bt.psa.v4.SdkLibV34.PublicInterface
+Imports CPluginDevice = DRADEVIO.bt.psa.v4.DataObjectV34.CDevice
+Imports CPhase2Plugin = DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.CiOpPh20Plugin
+#End If
 
 Namespace MainControl
     ''' <summary>
@@ -9,10 +44,10 @@ Namespace MainControl
     Public Class CConfirmAdminControl
 
 #Region "Declaration"
-        Private m_Phase2Plugin As CiOpPh20Plugin
+        Private m_Phase2Plugin As CPhase2Plugin
 
         Private m_DeviceManagementInfo As CDeviceManagementInfo
-        Private m_Device As DataObjectV34.CDevice
+        Private m_Device As CPluginDevice
         Private m_LogFolderPath As String
 
         ''' <summary>
@@ -25,7 +60,7 @@ Namespace MainControl
         ''' failure in place.
         ''' </summary>
         Private m_LastSdkError As Integer
-        Private m_LastError As SdkLibV34.ComSequence.CSdkSequence.ESDKLIBERROR
+        Private m_LastError As ESDKLIBERROR
 
 #End Region
 
@@ -42,7 +77,7 @@ Namespace MainControl
         ''' </summary>
         Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo,
                        ByVal _LogFolderPath As String,
-                       ByVal _Phase2Plugin As CiOpPh20Plugin
+                       ByVal _Phase2Plugin As CPhase2Plugin
                        )
             m_LogFolderPath = _LogFolderPath
             m_DeviceManagementInfo = _DeviceManagementInfo
@@ -80,7 +115,7 @@ Namespace MainControl
         Private Sub ConfirmAdminExecute()
             ' The controller receives the log folder, the plugin's data folder, the crypto key and
             ' the info object carrying the password.
-            Dim _SDKController As New SdkLibV34.PublicInterface.CConfirmAdminController(
+            Dim _SDKController As New CConfirmAdminController(
             m_LogFolderPath,
             m_Phase2Plugin.DataFolderPath,
             m_Phase2Plugin.CryptoKey,
