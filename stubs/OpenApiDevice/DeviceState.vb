@@ -481,9 +481,10 @@ Public Class DeviceState
         Return Nothing
     End Function
 
+    ''' <summary>The text at a path of element names, whatever namespace the sender gave them (V6.5's track fields).</summary>
     Private Shared Function TextOf(ByVal node As XmlNode, ByVal path As String) As String
         If node Is Nothing Then Return ""
-        Dim found As XmlNode = node.SelectSingleNode(path)
+        Dim found As XmlNode = node.SelectSingleNode(String.Join("/", path.Split("/"c).Select(Function(name) "*[local-name()='" & name & "']")))
         Return If(found Is Nothing, "", found.InnerText)
     End Function
 

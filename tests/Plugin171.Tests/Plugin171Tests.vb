@@ -150,12 +150,12 @@ Public Class Plugin171Tests
         End If
     End Sub
 
-    ''' <summary>The device's data as loaded, changed by the caller, exported as a backup file with the plug-in's key.</summary>
-    Private Function Backup(ByVal change As Action(Of DRADEVIO.bt.psa.v4.DataObjectV65.CDevice)) As String
+    ''' <summary>The device's data as loaded, changed by the caller where it gives a change, exported as a backup file with the plug-in's key.</summary>
+    Private Function Backup(Optional ByVal change As Action(Of DRADEVIO.bt.psa.v4.DataObjectV65.CDevice) = Nothing) As String
         Dim plugin As CIcarusPh10Plugin = NewPlugin()
         Dim view As FDeviceView = Open(plugin)
         Dim fileName As String = Path.Combine(m_Folder, "backup.bin")
-        change(view.TargetDevice)
+        If change IsNot Nothing Then change(view.TargetDevice)
         Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, fileName, CryptoKey))
         Return fileName
     End Function
@@ -173,6 +173,40 @@ Public Class Plugin171Tests
         ShowFunction(rightKey, CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
         Answering(Sub() ClickMenu(rightKey, "MenuItem_0_3_0"), Sub(dialog) ChooseBackup(dialog, file, CryptoKey))
         Assert.Contains("Imported desk", rightKey.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).Select(Function(a) a.Name))
+    End Sub
+
+    <Fact>
+    Public Sub AuthRestoreWritesTheBackupsAuthSettingsToTheDevice()
+        ' A device with a hard disk (the menu item needs one, and then user boxes, none here) whose
+        ' users count on account tracks; the track counters a restore writes back are kept apart.
+        m_Device.Stop()
+        Dim data As New Xml.XmlDocument
+        data.Load(Path.Combine(m_Folder, "device.xml"))
+        data.SelectSingleNode("//Option/Hdd/*[local-name()='Installed']").InnerText = "true"
+        data.SelectSingleNode("//AuthSetting/TrackMode/*[local-name()='TrackType']").InnerText = "AccountPassword"
+        Dim boxes As Xml.XmlElement = data.CreateElement("UserBoxList")
+        boxes.SetAttribute("List", "BoxInfo")
+        boxes.SetAttribute("Key", "BoxID")
+        data.SelectSingleNode("/Device/Items").AppendChild(boxes)
+        data.SelectSingleNode("/Device/Items").AppendChild(data.CreateElement("TrackCounter"))
+        data.Save(Path.Combine(m_Folder, "device.xml"))
+        m_Device = New OpenApiDevice.DeviceServer(Path.Combine(m_Folder, "device.xml"))
+        m_Device.Start(0)
+        Dim file As String = Backup()
+
+        Dim view As FDeviceView = Open(NewPlugin())
+        ShowFunction(view, CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Dim results As New List(Of String)
+        ' The backup file and its key, then the wizard: its confirm page, then its result page.
+        Assert.Equal({"", "FInputCryptoKey", "AuthRestoreWizard", "AuthRestoreWizard"}, Answering(Sub() ClickMenu(view, "MenuItem_0_6"),
+                                                                                             Sub(dialog)
+                                                                                                 ChooseBackup(dialog, file, CryptoKey)
+                                                                                                 results.AddRange(dialog.Controls.Find("lblResult_No", True).Select(Function(c) c.Text))
+                                                                                             End Sub))
+        Assert.DoesNotContain("write error", Assert.Single(results), StringComparison.OrdinalIgnoreCase)
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"Office", "Lab"}, reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Where(Function(t) t.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(t) t.TrackSetting.TrackName))
     End Sub
 
 End Class

@@ -305,7 +305,8 @@ Namespace Utility
             ' シリアル化
             Dim xmlString As String = CXmlSerializeUtility.GetSerializedXml(
                                                 target, GetType(CTrackSetting), MessageNamespace)
-            Return xmlString
+            ' The message's element is Track, the name V6.5's CTrackSetting does not give itself.
+            Return "<Track" & xmlString.Substring("<CTrackSetting".Length, xmlString.Length - "<CTrackSetting".Length - "</CTrackSetting>".Length) & "</Track>"
         Catch ex As Exception
             Return ""
         Finally
