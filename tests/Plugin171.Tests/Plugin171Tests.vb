@@ -209,4 +209,21 @@ Public Class Plugin171Tests
         Assert.Equal({"Office", "Lab"}, reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Where(Function(t) t.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(t) t.TrackSetting.TrackName))
     End Sub
 
+    <Fact>
+    Public Sub ChangeAuthModeWizardWritesTheNewMode()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim tree As TreeView = Find(Of TreeView)(view, "tvwFunction")
+        tree.SelectedNode = Assert.Single(Flatten(tree.Nodes), Function(n) CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthRootType.Equals(n.Tag))
+        ' The wizard: its mode page, where the account track mode is chosen, then its write-start page.
+        Assert.Equal({"FWizardMain", "FWizardMain"}, Answering(Sub() ClickMenu(view, "MenuItem_0_7"),
+                                                               Sub(dialog)
+                                                                   For Each list As ListView In dialog.Controls.Find("lstAuthTemplate", True)
+                                                                       Assert.Single(list.Items.Cast(Of ListViewItem), Function(i) CAuthSetting.EAuthModeSimple_MideVan.TrackAccount.Equals(i.Tag)).Selected = True
+                                                                   Next
+                                                               End Sub))
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal(CAuthSetting.EAuthModeSimple_MideVan.TrackAccount, reopened.TargetDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
+    End Sub
+
 End Class

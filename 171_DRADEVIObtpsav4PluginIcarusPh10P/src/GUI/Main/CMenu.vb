@@ -69,6 +69,8 @@ Namespace GUI.Main
                     .mnuAuthRestore.Enabled = False
                 End If
                 ' The auth mode is written to the device: not under local file management.
+                .mnuAuthModeChange.Enabled = frmDeviceView.TargetDeviceManagementInfo.IsLocalFileManagement = False AndAlso _
+                    SetAuthModeChangeEnabled(objCurrentFunction, objDeviceData)
 
                 ' mnuWriteToDevice is not set in this method. Its current state is read as it was
                 ' left elsewhere.
@@ -666,6 +668,24 @@ Namespace GUI.Main
             blnExport = blnAll
 
         End Sub
+
+        ''' <summary>
+        ''' The auth mode can be changed from the auth root node when no auth setting, track, user or
+        ''' server setting is edited or in error, and no middle server authenticates.
+        ''' </summary>
+        Private Shared Function SetAuthModeChangeEnabled(ByVal objCurrentFunction As CIcarusPh10PluginTypes.FunctionTreeNodeType, _
+                                                         ByVal objDeviceData As DataObjectV65.Device.CDeviceData) As Boolean
+            Return objCurrentFunction = CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthRootType AndAlso _
+                   Not (Utility.CAuthSetting.IsEdited(objDeviceData.Authentication.AuthSetting) OrElse _
+                        Utility.CAuthSetting.IsError(objDeviceData.Authentication.AuthSetting) OrElse _
+                        Utility.CTrack.IsEdited(objDeviceData.Authentication.TrackCollection) OrElse _
+                        Utility.CTrack.IsError(objDeviceData.Authentication.TrackCollection) OrElse _
+                        Utility.CUser.IsEdited(objDeviceData.Authentication.UserCollection) OrElse _
+                        Utility.CUser.IsError(objDeviceData.Authentication.UserCollection) OrElse _
+                        Utility.CAuthSetting.IsEditedServerSetting(objDeviceData.Authentication.AuthSetting.AuthMode.ServerSetting) OrElse _
+                        Utility.CAuthSetting.IsErrorServerSetting(objDeviceData.Authentication.AuthSetting.AuthMode.ServerSetting)) AndAlso _
+                   objDeviceData.Authentication.AuthSetting.AuthMode.AuthType <> "MiddleServer"
+        End Function
 
         ''' <summary>
         ''' The returned value is overwritten by SetFileMenuEnabled, which also ANDs it with "not

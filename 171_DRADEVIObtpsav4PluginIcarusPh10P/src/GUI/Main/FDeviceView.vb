@@ -25,6 +25,7 @@ Namespace GUI.Main
         Friend WithEvents mnuFileExportTrack As New ToolStripMenuItem
         Friend WithEvents mnuFileExportAll As New ToolStripMenuItem
         Friend WithEvents mnuAuthRestore As New ToolStripMenuItem
+        Friend WithEvents mnuAuthModeChange As New ToolStripMenuItem
         Friend WithEvents mnuFileClose As New ToolStripMenuItem
         Friend mnuEdit As New ToolStripMenuItem
         Friend WithEvents mnuEditAdd As New ToolStripMenuItem
@@ -81,6 +82,7 @@ Namespace GUI.Main
             AddMenu(mnuFileExport, mnuFileExportAll, "GUI.Main.FDeviceView.MenuItem_0_4_3")           ' All
             mnuFile.DropDownItems.Add(New ToolStripSeparator)
             AddMenu(mnuFile, mnuAuthRestore, "GUI.Main.FDeviceView.MenuItem_0_6")                     ' Restore auth settings
+            AddMenu(mnuFile, mnuAuthModeChange, "GUI.Main.FDeviceView.MenuItem_0_7")                  ' Change auth mode
             mnuFile.DropDownItems.Add(New ToolStripSeparator)
             AddMenu(mnuFile, mnuFileClose, "GUI.Main.FDeviceView.MenuItem_0_10")                      ' Close
             AddMenu(Nothing, mnuEdit, "GUI.Main.FDeviceView.MenuItem_1")                              ' Edit
@@ -386,6 +388,17 @@ Namespace GUI.Main
             Me.TargetDeviceManagementInfo = control.ResultManagementInfo
             Me.TargetDevice = control.ResultDevice
             BuildFunctionTree()
+        End Sub
+
+        ''' <summary>
+        ''' Changes the device's auth mode through the change-auth-mode wizard, which writes it, then
+        ''' loads what the device holds after it.
+        ''' </summary>
+        Private Sub ChangeAuthMode(ByVal sender As Object, ByVal e As EventArgs) Handles mnuAuthModeChange.Click
+            Dim wizard As New ChangeAuthMode.CWizardControl(Me.TargetDeviceManagementInfo, Me.TargetDevice, GetTemplate(), Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath)
+            If Not wizard.Execute() Then Return
+            Me.TargetDeviceManagementInfo = wizard.ResultManagementInfo
+            LoadDevice()
         End Sub
 
         Private Sub EditMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditAdd.Click, mnuEditModify.Click, mnuEditRemove.Click, mnuEditCopy.Click, mnuEditPaste.Click, mnuEditSearch.Click, mnuEditSetDefault.Click, mnuListColumnSetting.Click

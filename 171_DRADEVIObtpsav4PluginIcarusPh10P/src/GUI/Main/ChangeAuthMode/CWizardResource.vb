@@ -26,7 +26,7 @@ Public Class CWizardResource
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Shared Function GetAuthModeDisplayExpression(ByVal SimpleAuthenticateMode As CAuthSetting.EAuthModeSimple) As String
-        ' Maps a simple mode to its localized name. Invalid and unlisted values give an empty
+        ' Maps a simple mode to its localized name. ErrorMode and unlisted values give an empty
         ' string rather than an error.
         Dim _
             displayModeStr As String
@@ -37,13 +37,13 @@ Public Class CWizardResource
                 displayModeStr = CResource.GetResource("AuthModeSimple_TrackAccount")
             Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                 displayModeStr = CResource.GetResource("AuthModeSimple_TrackPasswordOnly")
-            Case CAuthSetting.EAuthModeSimple.UserAuth_Device
+            Case CAuthSetting.EAuthModeSimple.UserAuth
                 displayModeStr = CResource.GetResource("AuthModeSimple_UserAuth_Device")
             Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 displayModeStr = CResource.GetResource("AuthModeSimple_UserAuthAndTrack")
             Case CAuthSetting.EAuthModeSimple.MiddleServer
                 displayModeStr = CResource.GetResource("AuthModeSimple_MiddleServer")
-            Case CAuthSetting.EAuthModeSimple.Invalid
+            Case CAuthSetting.EAuthModeSimple.ErrorMode
                 displayModeStr = ""
             ' A value added to EAuthModeSimple without a case here shows as empty text.
             Case Else
@@ -66,7 +66,7 @@ Public Class CWizardResource
                 displayModeStr = CResource.GetResource("AuthModeSimple_TrackAccount")
             Case CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                 displayModeStr = CResource.GetResource("AuthModeSimple_TrackPasswordOnly")
-            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuth_Device
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuth
                 displayModeStr = CResource.GetResource("AuthModeSimple_UserAuth_Device")
             Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                 ' Unlike the other function, UserAuthAndTrack uses its own _MideVan key here.
@@ -85,7 +85,7 @@ Public Class CWizardResource
                 displayModeStr = CResource.GetResource("AuthModeSimple_UserAuthAndExtServer")
             Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                 displayModeStr = CResource.GetResource("AuthModeSimple_UserAuthAndTrackAndExtServer")
-            Case CAuthSetting.EAuthModeSimple_MideVan.Invalid
+            Case CAuthSetting.EAuthModeSimple_MideVan.ErrorMode
                 displayModeStr = ""
             ' A value added to EAuthModeSimple_MideVan without a case here shows as empty text on
             ' the write-start page.

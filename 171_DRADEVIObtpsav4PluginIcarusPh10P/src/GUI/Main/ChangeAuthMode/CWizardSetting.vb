@@ -21,9 +21,9 @@ Public Class CWizardSetting
     Private m_CanSetBoxDeleteOpt As Boolean = False
     Private m_logFileName As String
     ''' <summary>
-    ''' Stays Invalid until a page sets a mode; the display helper then returns empty text.
+    ''' Stays ErrorMode until a page sets a mode; the display helper then returns empty text.
     ''' </summary>
-    Private m_AffterSimpleAuthenticateMode As CAuthSetting.EAuthModeSimple_MideVan = CAuthSetting.EAuthModeSimple_MideVan.Invalid
+    Private m_AffterSimpleAuthenticateMode As CAuthSetting.EAuthModeSimple_MideVan = CAuthSetting.EAuthModeSimple_MideVan.ErrorMode
     Private m_AssignedAuthUser As Int32 = 1
     Private m_BoxDeleteOption As String
 

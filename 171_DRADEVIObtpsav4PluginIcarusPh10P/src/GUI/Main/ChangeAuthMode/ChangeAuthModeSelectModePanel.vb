@@ -128,6 +128,14 @@ Public Class ChangeAuthModeSelectModePanel
         CFormUtility.SetControlStyle(Me, Me.ToolTip1)
     End Sub
     ''' <summary>
+    ''' Shows the device's current mode, as the write-start page shows it, and lists the modes it
+    ''' may change to.
+    ''' </summary>
+    Private Sub myInit()
+        txtAuthModeValue.Text = CWizardResource.GetAuthModeDisplayExpression_MideVan(m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
+        UpdateList()
+    End Sub
+    ''' <summary>
     ''' Initialize parameters
     ''' </summary>
     ''' <param name="objParameterInfo"></param>
@@ -149,10 +157,10 @@ Public Class ChangeAuthModeSelectModePanel
         Me.lstAuthTemplate.Items.Clear()
 
         ' The list holds only modes in the same group as the current mode, and the current mode
-        ' itself is never listed. A current mode outside these cases, such as NoAuth, leaves the
+        ' itself is never listed. A current mode outside these cases, such as None, leaves the
         ' list empty, so nothing can be selected and Next stays blocked.
         Select Case m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server, DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LocalDevice, DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Card, DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Certificate, DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Access
+            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server, DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth, DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
 
                 If Not m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.Server Then
                     Dim strDisplay As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.Server)
@@ -160,106 +168,25 @@ Public Class ChangeAuthModeSelectModePanel
                     lstSubItem.Tag = CAuthSetting.EAuthModeSimple_MideVan.Server
                 End If
 
-                If Not m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.LocalDevice Then
-                    Dim strDisplay As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.LocalDevice)
+                If Not m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.UserAuth Then
+                    Dim strDisplay As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.UserAuth)
                     Dim lstSubItem As ListViewItem = Me.lstAuthTemplate.Items.Add(strDisplay)
-                    lstSubItem.Tag = CAuthSetting.EAuthModeSimple_MideVan.LocalDevice
+                    lstSubItem.Tag = CAuthSetting.EAuthModeSimple_MideVan.UserAuth
                 End If
 
-                If Not m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.Card Then
-                    Dim strDisplay As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.Card)
+                If Not m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.TrackAccount Then
+                    Dim strDisplay As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.TrackAccount)
                     Dim lstSubItem As ListViewItem = Me.lstAuthTemplate.Items.Add(strDisplay)
-                    lstSubItem.Tag = CAuthSetting.EAuthModeSimple_MideVan.Card
+                    lstSubItem.Tag = CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
                 End If
 
-                If Not m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.Certificate Then
-                    Dim strDisplay As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.Certificate)
-                    Dim lstSubItem As ListViewItem = Me.lstAuthTemplate.Items.Add(strDisplay)
-                    lstSubItem.Tag = CAuthSetting.EAuthModeSimple_MideVan.Certificate
-                End If
+            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
 
-                If Not m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.Access Then
-                    Dim strDisplay As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.Access)
-                    Dim lstSubItem As ListViewItem = Me.lstAuthTemplate.Items.Add(strDisplay)
-                    lstSubItem.Tag = CAuthSetting.EAuthModeSimple_MideVan.Access
-                End If
-
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SystemFB, DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.AreaFB
-
-                If Not m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.SystemFB Then
-                    Dim strDisplay As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.SystemFB)
-                    Dim lstSubItem As ListViewItem = Me.lstAuthTemplate.Items.Add(strDisplay)
-                    lstSubItem.Tag = CAuthSetting.EAuthModeSimple_MideVan.SystemFB
-                End If
-
-                If Not m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.AreaFB Then
-                    Dim strDisplay As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.AreaFB)
-                    Dim lstSubItem As ListViewItem = Me.lstAuthTemplate.Items.Add(strDisplay)
-                    lstSubItem.Tag = CAuthSetting.EAuthModeSimple_MideVan.AreaFB
-                End If
-
-                ' Card, Certificate and Access are offered from SystemFB or AreaFB only when the
-                ' device is not in PKI mode.
-                If m_WizardSetting.Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Security.IsPkiMode = False Then
-                    Dim strDisplay As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.Card)
-                    Dim lstSubItem As ListViewItem = Me.lstAuthTemplate.Items.Add(strDisplay)
-                    lstSubItem.Tag = CAuthSetting.EAuthModeSimple_MideVan.Card
-
-                    strDisplay = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.Certificate)
-                    lstSubItem = Me.lstAuthTemplate.Items.Add(strDisplay)
-                    lstSubItem.Tag = CAuthSetting.EAuthModeSimple_MideVan.Certificate
-
-                    strDisplay = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.Access)
-                    lstSubItem = Me.lstAuthTemplate.Items.Add(strDisplay)
-                    lstSubItem.Tag = CAuthSetting.EAuthModeSimple_MideVan.Access
-                End If
-
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.AdPhysicalCard, DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.AdMFP90
-                If Not m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.AdPhysicalCard Then
-                    Dim strDisplay As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.AdPhysicalCard)
-                    Dim lstSubItem As ListViewItem = Me.lstAuthTemplate.Items.Add(strDisplay)
-                    lstSubItem.Tag = CAuthSetting.EAuthModeSimple_MideVan.AdPhysicalCard
-                End If
-
-                If Not m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.AdMFP90 Then
-                    Dim strDisplay As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.AdMFP90)
-                    Dim lstSubItem As ListViewItem = Me.lstAuthTemplate.Items.Add(strDisplay)
-                    lstSubItem.Tag = CAuthSetting.EAuthModeSimple_MideVan.AdMFP90
-                End If
-
-
-                ' From AdPhysicalCard or AdMFP90, Card, Certificate and Access are always offered.
-                ' They are never the current mode in this group, so no exclusion check is needed.
-                Dim strDisplay1 As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.Card)
+                ' From TrackPasswordOnly, TrackAccount is always offered. It is never the current
+                ' mode in this group, so no exclusion check is needed.
+                Dim strDisplay1 As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.TrackAccount)
                 Dim lstSubItem1 As ListViewItem = Me.lstAuthTemplate.Items.Add(strDisplay1)
-                lstSubItem1.Tag = CAuthSetting.EAuthModeSimple_MideVan.Card
-
-                strDisplay1 = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.Certificate)
-                lstSubItem1 = Me.lstAuthTemplate.Items.Add(strDisplay1)
-                lstSubItem1.Tag = CAuthSetting.EAuthModeSimple_MideVan.Certificate
-
-                strDisplay1 = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.Access)
-                lstSubItem1 = Me.lstAuthTemplate.Items.Add(strDisplay1)
-                lstSubItem1.Tag = CAuthSetting.EAuthModeSimple_MideVan.Access
-
-            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LdapMpi, DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.GoogleEpi, DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.PaPCL
-                If Not m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.LdapMpi Then
-                    Dim strDisplay As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.LdapMpi)
-                    Dim lstSubItem As ListViewItem = Me.lstAuthTemplate.Items.Add(strDisplay)
-                    lstSubItem.Tag = CAuthSetting.EAuthModeSimple_MideVan.LdapMpi
-                End If
-
-                If Not m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.GoogleEpi Then
-                    Dim strDisplay As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.GoogleEpi)
-                    Dim lstSubItem As ListViewItem = Me.lstAuthTemplate.Items.Add(strDisplay)
-                    lstSubItem.Tag = CAuthSetting.EAuthModeSimple_MideVan.GoogleEpi
-                End If
-
-                If Not m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.PaPCL Then
-                    Dim strDisplay As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.PaPCL)
-                    Dim lstSubItem As ListViewItem = Me.lstAuthTemplate.Items.Add(strDisplay)
-                    lstSubItem.Tag = CAuthSetting.EAuthModeSimple_MideVan.PaPCL
-                End If
+                lstSubItem1.Tag = CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
         End Select
 
         Me.lstAuthTemplate.EndUpdate()
@@ -298,8 +225,8 @@ Public Class ChangeAuthModeSelectModePanel
 
     ''' <summary>
     ''' The box options are enabled only for certain pairs of current and target mode. For example,
-    ''' Card to Server enables them, while Card to LocalDevice does not. From LocalDevice, AreaFB or
-    ''' AdMFP90 they are enabled for every target.
+    ''' TrackAccount to Server enables them, while TrackAccount to UserAuth does not. From UserAuth
+    ''' they are enabled for every target.
     ''' </summary>
     Private Sub SetOptionEnable()
         ' With no row selected, Next is also blocked and the message is set to ask for a
@@ -311,12 +238,11 @@ Public Class ChangeAuthModeSelectModePanel
             Return
         End If
 
-        ' The mode is cast to EAuthModeSimple_MideVan so that NoAuth, which UpdateList never lists,
+        ' The mode is cast to EAuthModeSimple_MideVan so that None, which UpdateList never lists,
         ' can be matched.
         Select Case DirectCast(Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan, CAuthSetting.EAuthModeSimple_MideVan)
-            ' When the current mode is Access or NoAuth, the options stay disabled whatever the
-            ' target is.
-            Case CAuthSetting.EAuthModeSimple_MideVan.Access, CAuthSetting.EAuthModeSimple_MideVan.NoAuth
+            ' When the current mode is None, the options stay disabled whatever the target is.
+            Case CAuthSetting.EAuthModeSimple_MideVan.None
                 ChgBoxOptionEnable(False)
                 Return
             Case Else
@@ -332,46 +258,26 @@ Public Class ChangeAuthModeSelectModePanel
 
 
         Select Case m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan
-            ' From Card or Certificate, only Server or Access enables the options.
-            Case CAuthSetting.EAuthModeSimple_MideVan.Card, CAuthSetting.EAuthModeSimple_MideVan.Certificate
-                If m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.Server OrElse m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.Access Then
+            ' From TrackAccount, only Server enables the options.
+            Case CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
+                If m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.Server Then
                     ChgBoxOptionEnable(True)
                 Else
                     ChgBoxOptionEnable(False)
                 End If
             Case CAuthSetting.EAuthModeSimple_MideVan.Server
-                If m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.Card OrElse m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.Certificate OrElse m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.Access Then
+                If m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.TrackAccount Then
                     ChgBoxOptionEnable(True)
                 Else
                     ChgBoxOptionEnable(False)
                 End If
-            Case CAuthSetting.EAuthModeSimple_MideVan.AdPhysicalCard
-                If m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.Card OrElse m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.Certificate OrElse m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.Access Then
+            Case CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
+                If m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.TrackAccount Then
                     ChgBoxOptionEnable(True)
                 Else
                     ChgBoxOptionEnable(False)
                 End If
-            Case CAuthSetting.EAuthModeSimple_MideVan.SystemFB
-                If m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.Card OrElse m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.Certificate OrElse m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.Access Then
-                    ChgBoxOptionEnable(True)
-                Else
-                    ChgBoxOptionEnable(False)
-                End If
-            ' From GoogleEpi, only LdapMpi enables the options.
-            Case CAuthSetting.EAuthModeSimple_MideVan.GoogleEpi
-                If m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.LdapMpi Then
-                    ChgBoxOptionEnable(True)
-                Else
-                    ChgBoxOptionEnable(False)
-                End If
-            ' From PaPCL, LdapMpi or GoogleEpi enables the options.
-            Case CAuthSetting.EAuthModeSimple_MideVan.PaPCL
-                If m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.LdapMpi OrElse m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.GoogleEpi Then
-                    ChgBoxOptionEnable(True)
-                Else
-                    ChgBoxOptionEnable(False)
-                End If
-            Case CAuthSetting.EAuthModeSimple_MideVan.LocalDevice, CAuthSetting.EAuthModeSimple_MideVan.AreaFB, CAuthSetting.EAuthModeSimple_MideVan.AdMFP90
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuth
                 ChgBoxOptionEnable(True)
             Case Else
                 ChgBoxOptionEnable(False)
@@ -452,22 +358,22 @@ Public Class ChangeAuthModeSelectModePanel
 #End Region
 
     ''' <summary>
-    ''' Returns True when the store for the current mode is full. For LocalDevice that is the user
-    ''' entries, and for Card or AdPhysicalCard the track entries, measured against the device
+    ''' Returns True when the store for the current mode is full. For UserAuth that is the user
+    ''' entries, and for TrackAccount or TrackPasswordOnly the track entries, measured against the device
     ''' maximum. This uses EAuthModeSimple, not the _MideVan modes used elsewhere on this page.
     ''' </summary>
     Private Function isFullEntry(ByVal _DeviceData As CDeviceData) As Boolean
         Dim maxEntryCount As Integer
         ' Local device
-        If (_DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.LocalDevice) Then
+        If (_DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuth) Then
             maxEntryCount = _DeviceData.Authentication.GetUserMaxEntryCount()
             ' ">=" also counts a count already above the maximum as full.
             If (_DeviceData.Authentication.UserCollection.GetEntryCount() >= maxEntryCount) Then
                 Return True
             End If
             ' Card or ID card
-        ElseIf (_DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.AdPhysicalCard OrElse _
-            _DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.Card) Then
+        ElseIf (_DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackPasswordOnly OrElse _
+            _DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackAccount) Then
             maxEntryCount = _DeviceData.Authentication.GetTrackMaxEntryCount()
             If (_DeviceData.Authentication.TrackCollection.GetEntryCount() >= maxEntryCount) Then
                 Return True
@@ -503,15 +409,13 @@ Public Class ChangeAuthModeSelectModePanel
     End Function
 
     ''' <summary>
-    ''' Under the "VendorKM" key mode, LocalDevice, AreaFB, AdMFP90, Card, PaPCL and Certificate
-    ''' cannot be chosen as the target mode. Every other target, and every target under any other
+    ''' Under the "VendorKM" key mode, UserAuth and TrackAccount cannot be chosen as the target
+    ''' mode. Every other target, and every target under any other
     ''' key mode, passes.
     ''' </summary>
     Private Function chkVendorKM() As Boolean
         If m_WizardSetting.Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.SystemPermanentSetting.KeyMode.Equals("VendorKM") Then
-            If m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.LocalDevice OrElse m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.AreaFB _
-            OrElse m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.AdMFP90 OrElse m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.Card _
-            OrElse m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.PaPCL OrElse m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.Certificate Then
+            If m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.UserAuth OrElse m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.TrackAccount Then
                 Return False
             End If
         End If

@@ -108,6 +108,31 @@ Public Class ChangeAuthModeWriteStartPanel
         Return True
     End Function
 
+    ''' <summary>
+    ''' Puts the chosen mode into the device data the write sends (DeviceData): the auth and track
+    ''' types that V6.5 reads as that mode, and the box option of the mode page, which the page
+    ''' shows only where the administrator could choose it.
+    ''' </summary>
+    Private Sub SetDeDeviceData()
+        With m_WizardSetting.Device.DeviceData.Authentication.AuthSetting
+            Select Case m_WizardSetting.AffterSimpleAuthenticateMode
+                Case CAuthSetting.EAuthModeSimple_MideVan.Server
+                    .AuthMode.AuthType = "Server"
+                    .TrackMode.TrackType = "None"
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuth
+                    .AuthMode.AuthType = "Device"
+                    .TrackMode.TrackType = "None"
+                Case CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
+                    .AuthMode.AuthType = "None"
+                    .TrackMode.TrackType = "AccountPassword"
+            End Select
+            .BoxOperation = m_WizardSetting.BoxDeleteOption
+        End With
+        txtBoxDeleteOption.Visible = m_WizardSetting.CanSetBoxDeleteOption
+        lblBoxDeleteOption.Visible = m_WizardSetting.CanSetBoxDeleteOption
+        txtBoxDeleteOption.Text = CResource.GetResource("BoxOperation_" & m_WizardSetting.BoxDeleteOption)
+    End Sub
+
 
 End Class
 End Namespace
