@@ -1,5 +1,13 @@
+' Plug-in 171 compiles this file too, with ICARUSPH10PLUGIN defined: its SdkLib is V6.5.
+#If ICARUSPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
+Imports DRADEVIO.bt.psa.v4.SdkLibV65.ComSequence
+Imports SdkLib = DRADEVIO.bt.psa.v4.SdkLibV65
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Library
 Imports DRADEVIO.bt.psa.v4.SdkLibV62.ComSequence
+Imports SdkLib = DRADEVIO.bt.psa.v4.SdkLibV62
+#End If
 
 Namespace GUI.Main.ChangeAuthMode
     ''' <summary>
@@ -107,7 +115,7 @@ Namespace GUI.Main.ChangeAuthMode
                 End If
                 sequence.DeviceManagementInfo = .ManagementInfo
                 sequence.Parent = Me
-                Using progress As New SdkLibV62.Gui.FCommonProgress
+                Using progress As New SdkLib.Gui.FCommonProgress
                     progress.ComExecutable = sequence
                     progress.ShowDialog(Me)
                 End Using
