@@ -8,7 +8,8 @@
 '     the RequestItem it names ("" without one), in the kept setting's own shape, keeping the fields
 '     of the kept setting it leaves out; a Get returns what is stored for each RequestItem;
 '   - a list family (attributes List = the entry's element, Key = its key element) holds entries:
-'     a Set adds or replaces entries by key and answers their keys (with CreateCondition/Auto it
+'     a Set adds or replaces entries by key (found by its name, in any namespace) and answers their
+'     keys (with CreateCondition/Auto it
 '     numbers them itself), a Get returns them filtered by its *ListCondition and
 '     paged by OffsetRange Start (1-based) and Length (a condition field "All" selects every kind),
 '     a Delete removes one by key or all (AllItem), a Clear sets the Count elements of one or all
