@@ -36,6 +36,8 @@ Public Module MainModule
         Public Shared ReadOnly AppOptionFile As String = UserFolder + "\Systemdata\AppOption.xml"
         ''' <summary>The function plugins' list layouts (columns and widths); read only, defaults when missing.</summary>
         Public Shared ReadOnly GuiSettingFile As String = UserFolder + "\Systemdata\GuiData\AppGuiSetting.xml"
+        ''' <summary>The setting templates the device plugins read and add to; the first start copies the program's Systemdata\Template.xml there.</summary>
+        Public Shared ReadOnly TemplateFile As String = UserFolder + "\Systemdata\Template\Template.xml"
         Public Shared ReadOnly PluginFolder As String = Application.StartupPath + "\plugins\PSDA\runtime"
         Public Shared ReadOnly HelpFolder As String = PluginFolder + "\Help"
     End Class
@@ -45,6 +47,10 @@ Public Module MainModule
         Application.AddMessageFilter(New CResourceMessageFilter())
         Directory.CreateDirectory(MyApp.DataFolder)
         Directory.CreateDirectory(MyApp.LogFolder)
+        If Not File.Exists(MyApp.TemplateFile) Then
+            Directory.CreateDirectory(MyApp.TemplateFile.Remove(MyApp.TemplateFile.LastIndexOf("\"c)))
+            File.Copy(MyApp.SystemFolder + "\Template.xml", MyApp.TemplateFile)
+        End If
 
         Dim appContext As New Bean("AppContext")
         appContext.SetValue("AppSystemFolder", MyApp.SystemFolder)

@@ -18,16 +18,30 @@ Public Class Plugin170Tests
     Private Const Password As String = "12345678"
     Private Const CryptoKey As String = "plugin170-tests"
     Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "Plugin170Tests" & Guid.NewGuid().ToString("N"))
+    ''' <summary>The plug-ins' data folder where the program has it (Systemdata\Data in the user's data folder).</summary>
+    Private ReadOnly m_DataFolder As String = Path.Combine(m_Folder, "Systemdata", "Data")
     Private m_Device As OpenApiDevice.DeviceServer
     Private ReadOnly m_Views As New List(Of Form)
 
     Public Sub New()
-        Directory.CreateDirectory(m_Folder)
-        ' Users with account tracks (device-v62.xml has users only, track mode None).
+        Directory.CreateDirectory(m_DataFolder)
+        ' The setting templates as the program's first start leaves them in the user's data folder.
+        Directory.CreateDirectory(Path.Combine(m_Folder, "Systemdata", "Template"))
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Template.xml"), Path.Combine(m_Folder, "Systemdata", "Template", "Template.xml"))
+        StartDevice(Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' (Re)starts the stand-in device with device-v62.xml, its users with account tracks (the file
+    ''' has users only, track mode None), and the key mode given.
+    ''' </summary>
+    Private Sub StartDevice(ByVal keyMode As String)
         Dim data As New Xml.XmlDocument
         data.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device-v62.xml"))
         data.SelectSingleNode("//AuthSetting/TrackMode/*[local-name()='TrackType']").InnerText = "OnWithUserAuthentication"
+        If keyMode IsNot Nothing Then data.SelectSingleNode("//*[local-name()='KeyMode']").InnerText = keyMode
         data.Save(Path.Combine(m_Folder, "device.xml"))
+        If m_Device IsNot Nothing Then m_Device.Stop()
         m_Device = New OpenApiDevice.DeviceServer(Path.Combine(m_Folder, "device.xml"))
         m_Device.Start(0)
     End Sub
@@ -42,7 +56,7 @@ Public Class Plugin170Tests
 
     ''' <summary>The plug-in set up as the program sets it up for a device it opens.</summary>
     Private Function NewPlugin(Optional ByVal localFileName As String = Nothing) As CPelmeDor
-        Dim plugin As New CPelmeDor With {.DataFolderPath = m_Folder & Path.DirectorySeparatorChar, .LogFolderPath = m_Folder, .HelpFolderPath = m_Folder, .CryptoKey = CryptoKey, .MessageBoxTitle = "Plugin170Tests"}
+        Dim plugin As New CPelmeDor With {.DataFolderPath = m_DataFolder & Path.DirectorySeparatorChar, .LogFolderPath = m_Folder, .HelpFolderPath = m_Folder, .CryptoKey = CryptoKey, .MessageBoxTitle = "Plugin170Tests"}
         Dim dmi As New CDeviceManagementInfo With {.HostAddress = "127.0.0.1:" & m_Device.Port, .RegisterName = "stand-in"}
         ' As 042's device list gives it (CConverter.BeanToDeviceManagement): every function, loaded by default.
         For Each func As PluginDefine.CEnumDefine.EFunction In [Enum].GetValues(GetType(PluginDefine.CEnumDefine.EFunction)).Cast(Of PluginDefine.CEnumDefine.EFunction).Distinct()
@@ -209,7 +223,7 @@ Public Class Plugin170Tests
         Dim exported As String = Path.Combine(m_Folder, "exported.dat")
         Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, exported, CryptoKey))
 
-        Assert.True(plugin.SaveLocalFile(exported, CryptoKey, Path.Combine(m_Folder, "saved.dat"), CryptoKey))
+        Assert.True(plugin.SaveLocalFile(exported, CryptoKey, Path.Combine(m_DataFolder, "saved.dat"), CryptoKey))
         Dim opened As FDeviceView = Open(NewPlugin("saved.dat"))
         Assert.Equal({"Sales", "Support", "Accounts"}, Registered(opened.TargetDevice.DeviceData.Address.AbbrCollection))
         Assert.Equal(view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName),
@@ -254,6 +268,52 @@ Public Class Plugin170Tests
                       If dialog.Name = "FInputCryptoKey" Then Find(Of TextBox)(dialog, "txtPassword").Text = "backup-key"
                   End Sub)
         Assert.Equal({"Sales", "Support", "Accounts"}, view.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).Where(Function(a) a.IsEntry).Select(Function(a) a.Name))
+    End Sub
+
+    ''' <summary>
+    ''' Runs the change-auth-mode wizard from the auth root's menu item, choosing the mode on its
+    ''' first page; a message on the way (a refusal) is answered, then the wizard is cancelled.
+    ''' Returns the names of the dialogs answered.
+    ''' </summary>
+    Private Function ChangeAuthMode(ByVal view As FDeviceView, ByVal mode As CAuthSetting.EAuthModeSimple_MideVan) As List(Of String)
+        Dim tree As TreeView = Find(Of TreeView)(view, "tvwFunction")
+        tree.SelectedNode = Assert.Single(Flatten(tree.Nodes), Function(n) CPelmeDorTypes.FunctionTreeNodeType.AuthRootType.Equals(n.Tag))
+        Application.DoEvents()
+        Dim refused As Boolean = False
+        Return Answering(Sub() ClickMenu(view, "MenuItem_0_7"),
+                         Sub(dialog)
+                             If dialog.Name <> "FWizardMain" Then
+                                 refused = True
+                             ElseIf refused Then
+                                 dialog.AcceptButton = dialog.CancelButton
+                             Else
+                                 For Each item As ListViewItem In Flatten(dialog).OfType(Of ListView).Where(Function(l) l.Name = "lstAuthTemplate").SelectMany(Function(l) l.Items.Cast(Of ListViewItem))
+                                     item.Selected = mode.Equals(item.Tag)
+                                 Next
+                             End If
+                         End Sub)
+    End Function
+
+    <Fact>
+    Public Sub ChangeAuthModeWizardWritesTheNewMode()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"FWizardMain", "FWizardMain"}, ChangeAuthMode(view, CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer))
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal(CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer, reopened.TargetDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
+        Assert.Equal("Server", reopened.TargetDevice.DeviceData.Authentication.AuthSetting.AuthMode.DefaultAuthType)
+    End Sub
+
+    <Fact>
+    Public Sub ChangeAuthModeWizardRefusesAModeTheVendorKeyModeBars()
+        StartDevice("VendorKM")
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim asked As List(Of String) = ChangeAuthMode(view, CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer)
+        Assert.Equal(3, asked.Count)
+        Assert.NotEqual("FWizardMain", asked(1))
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal(CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, reopened.TargetDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
     End Sub
 
 End Class
