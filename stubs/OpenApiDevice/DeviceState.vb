@@ -300,9 +300,20 @@ Public Class DeviceState
     ''' setting keeps takes the value sent in the kept field's own shape, as a device answers in its
     ''' own names whatever namespaces the sender's serializer wrote (and the data file's copies of a
     ''' field in several namespaces all take it); a list, a field sent more than once, and a field the
-    ''' setting does not keep are stored as sent.
+    ''' setting does not keep are stored as sent (a list whose kept element has a Key attribute is
+    ''' changed entry by entry).
     ''' </summary>
     Private Shared Sub SetFields(ByVal kept As XmlElement, ByVal sent As List(Of XmlElement), Optional ByVal level As Integer = 0)
+        Dim key As String = "*[local-name()='" & kept.GetAttribute("Key") & "']"
+        If kept.HasAttribute("Key") Then
+            ' A list that the data file keys (Key="Week"): an entry sent changes the kept entry of
+            ' its key or is added, the other entries stay (a Set sends the changed entries only).
+            For Each entry As XmlElement In sent.Where(Function(f) f.SelectSingleNode(key) IsNot Nothing)
+                Dim old As XmlElement = kept.ChildNodes.OfType(Of XmlElement)().FirstOrDefault(Function(k) k.LocalName = entry.LocalName AndAlso TextOf(k, key) = TextOf(entry, key))
+                If old Is Nothing Then kept.AppendChild(entry) Else SetFields(old, entry.ChildNodes.OfType(Of XmlElement)().ToList(), level + 1)
+            Next
+            Return
+        End If
         If level > 1 Then
             For Each field As XmlElement In kept.ChildNodes.OfType(Of XmlElement)().ToList()
                 If Not sent.Exists(Function(f) f.LocalName = field.LocalName) Then kept.RemoveChild(field)

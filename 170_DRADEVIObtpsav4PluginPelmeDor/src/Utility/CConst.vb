@@ -22,5 +22,23 @@ Namespace Utility
             RUN_WEEK_DAY = 2
         End Enum
 
+        ''' <summary>
+        ''' The setting controls of an admin page, one row each in its setting list; a member's name
+        ''' is the name of its control on the page (the weekly timer's).
+        ''' </summary>
+        Public Enum TypeAdminSetting
+            ctlWeeklyTimerEnable
+            ctlAdminWeeklyTimerLearningSetting
+            ctlWeeklyTimerSun
+            ctlWeeklyTimerMon
+            ctlWeeklyTimerTue
+            ctlWeeklyTimerWed
+            ctlWeeklyTimerThu
+            ctlWeeklyTimerFri
+            ctlWeeklyTimerSat
+            ctlWeeklyTimerLunchTimeOff
+            ctlWeeklyTimerOverTime
+        End Enum
+
     End Class
 End Namespace

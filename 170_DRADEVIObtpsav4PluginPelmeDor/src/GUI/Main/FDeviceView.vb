@@ -188,23 +188,43 @@ Namespace GUI.Main
             ReDim m_Views(UBound(m_ParameterInfo.FunctionValueArray))
             m_ParameterInfo.AbstractMfpView = m_Views
             tvwFunction.Nodes.Clear()
-            Dim parent As TreeNode = Nothing
+            ' A node stands under the last root or group of its area, the first word of its type
+            ' (Device, Auth, Address, Box, Admin); an admin group (power management, network, ...)
+            ' stands under the admin root.
+            Dim parents As New Dictionary(Of String, TreeNode)
+            Dim adminRoot As TreeNode = Nothing
             For i As Integer = 0 To UBound(m_ParameterInfo.FunctionValueArray)
                 Dim nodeType As CPelmeDorTypes.FunctionTreeNodeType = m_ParameterInfo.FunctionValueArray(i)
                 Dim isRoot As Boolean = nodeType.ToString().EndsWith("RootType") OrElse nodeType = CPelmeDorTypes.FunctionTreeNodeType.BoxInfo
                 If Not isRoot AndAlso Not HasView(nodeType) Then Continue For
                 Dim node As New TreeNode(m_ParameterInfo.FunctionStringArray(i)) With {.Tag = nodeType, .NodeFont = tvwFunction.Font}
                 m_ParameterInfo.FunctionNodeArray(i) = node
-                If isRoot Then
+                Dim area As String = nodeType.ToString().Substring(0, nodeType.ToString().IndexOfAny("ABCDEFGHIJKLMNOPQRSTUVWXYZ".ToCharArray(), 1))
+                If isRoot AndAlso area = "Admin" AndAlso adminRoot IsNot Nothing Then
+                    adminRoot.Nodes.Add(node)
+                    parents(area) = node
+                ElseIf isRoot Then
                     tvwFunction.Nodes.Add(node)
-                    parent = node
-                ElseIf parent IsNot Nothing Then
-                    parent.Nodes.Add(node)
+                    parents(area) = node
+                    If area = "Admin" Then adminRoot = node
+                ElseIf parents.ContainsKey(area) Then
+                    parents(area).Nodes.Add(node)
                 End If
             Next
-            ' Roots without a child that has a window are left out of the tree; CParameterInfo
-            ' still keeps their nodes (the admin tree's review reads the admin root's).
-            For Each root As TreeNode In tvwFunction.Nodes.Cast(Of TreeNode).ToList()
+            ' Roots and groups without a child that has a window are left out of the tree (the
+            ' deepest first); CParameterInfo still keeps their nodes (the admin tree's review reads
+            ' the admin root's).
+            Dim all As New List(Of TreeNode)
+            Dim collect As Action(Of TreeNodeCollection) = Nothing
+            collect = Sub(nodes)
+                          For Each node As TreeNode In nodes
+                              all.Add(node)
+                              collect(node.Nodes)
+                          Next
+                      End Sub
+            collect(tvwFunction.Nodes)
+            all.Reverse()
+            For Each root As TreeNode In all
                 If root.Nodes.Count = 0 AndAlso Not HasView(CType(root.Tag, CPelmeDorTypes.FunctionTreeNodeType)) Then
                     root.Remove()
                 End If
@@ -239,7 +259,8 @@ Namespace GUI.Main
                      CPelmeDorTypes.FunctionTreeNodeType.AddressRootType, _
                      CPelmeDorTypes.FunctionTreeNodeType.AddressSpeedDialType, _
                      CPelmeDorTypes.FunctionTreeNodeType.AddressGroupType, _
-                     CPelmeDorTypes.FunctionTreeNodeType.BoxList
+                     CPelmeDorTypes.FunctionTreeNodeType.BoxList, _
+                     CPelmeDorTypes.FunctionTreeNodeType.AdminWeeklySettingType
                     Return True
             End Select
             Return False
@@ -265,6 +286,8 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
                 Case CPelmeDorTypes.FunctionTreeNodeType.BoxList
                     Return New MdiChild.BoxInfo.MfpBoxList(info, device, m_ParameterInfo)
+                Case CPelmeDorTypes.FunctionTreeNodeType.AdminWeeklySettingType
+                    Return New MdiChild.AdminSetting.PowerManage.MfpWeeklyTimerSetting(info, device, m_ParameterInfo)
             End Select
             Return Nothing
         End Function
