@@ -335,4 +335,21 @@ Public Class Plugin170Tests
         End With
     End Sub
 
+    <Fact>
+    Public Sub ProgramKeyMadeInItsPageIsWrittenAndOnTheDeviceWhenOpenedAgain()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim page As Form = ShowFunction(view, CPelmeDorTypes.FunctionTreeNodeType.AddressProgramType, "MfpProgramKeySetting")
+        Dim list As ListView = Find(Of ListView)(page, "lstProgramKey")
+        list.SelectedItems.Clear()
+        list.Items(0).Selected = True
+        ' As the user's click on the row ends (the page sets its buttons then).
+        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+        Assert.Equal({"FSelectMode", "FSingleEdit"}, Answering(Sub() Find(Of Button)(page, "btnEdit_AcsD").PerformClick(),
+                                                              Sub(dialog) If dialog.Name = "FSingleEdit" Then Find(Of TextBox)(dialog, "txtName").Text = "Scan to sales"))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Contains("Scan to sales", reopened.TargetDevice.DeviceData.Address.ProgramKeyCollection.Cast(Of CProgramKey).Select(Function(k) k.Name))
+    End Sub
+
 End Class

@@ -259,6 +259,7 @@ Namespace GUI.Main
                      CPelmeDorTypes.FunctionTreeNodeType.AddressRootType, _
                      CPelmeDorTypes.FunctionTreeNodeType.AddressSpeedDialType, _
                      CPelmeDorTypes.FunctionTreeNodeType.AddressGroupType, _
+                     CPelmeDorTypes.FunctionTreeNodeType.AddressProgramType, _
                      CPelmeDorTypes.FunctionTreeNodeType.BoxList, _
                      CPelmeDorTypes.FunctionTreeNodeType.AdminWeeklySettingType
                     Return True
@@ -284,6 +285,8 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpAbbrSetting(info, device, m_ParameterInfo)
                 Case CPelmeDorTypes.FunctionTreeNodeType.AddressGroupType
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
+                Case CPelmeDorTypes.FunctionTreeNodeType.AddressProgramType
+                    Return New MdiChild.AddressSetting.MfpProgramKeySetting(info, device, m_ParameterInfo)
                 Case CPelmeDorTypes.FunctionTreeNodeType.BoxList
                     Return New MdiChild.BoxInfo.MfpBoxList(info, device, m_ParameterInfo)
                 Case CPelmeDorTypes.FunctionTreeNodeType.AdminWeeklySettingType

@@ -1,4 +1,4 @@
-' Stand-in: the admin, auth-server and program-key pages that CParameterInfo refreshes when they
+' Stand-in: the admin and auth-server pages that CParameterInfo refreshes when they
 ' are open (UpdateTree, the IP-filter and network refreshes, the list updates). No part of the
 ' build holds them and FDeviceView opens none of them, so their slots in the view array stay
 ' Nothing; only the members CParameterInfo calls are here, and they change nothing.
@@ -68,16 +68,3 @@ Namespace GUI.MdiChild.AuthSetting
     End Class
 End Namespace
 
-Namespace GUI.MdiChild.AddressSetting
-    ''' <summary>
-    ''' The program-key page, whose file is out of the build until its editors (FSingleEdit,
-    ''' FSelectMode) are written; FDeviceView does not open it.
-    ''' </summary>
-    Public Class MfpProgramKeySetting
-        Inherits AbstractMfpView
-        Public Sub ReDispListView()
-        End Sub
-        Public Sub GetDataCount()
-        End Sub
-    End Class
-End Namespace
