@@ -197,6 +197,66 @@ Public Class Plugin174Tests
         Assert.Equal({"Sales", "Accounts"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
     End Sub
 
+    <Fact>
+    Public Sub UserEditedInItsPageIsWrittenAndReadBack()
+        WithTracks()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim userView As Form = ShowFunction(view, CIT5Ph33PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Dim list As ListView = Find(Of ListView)(userView, "lstUser")
+        list.Items(Column(list, 1).ToList().IndexOf("bob")).Selected = True
+        Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(userView, "btnEdit_AcsD").PerformClick(),
+                                          Sub(dialog) Find(Of TextBox)(dialog, "txtPassword").Text = "bob-2026"))
+        Assert.Equal("bob-2026", view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Single(Function(u) u.AuthUserSetting.UserName = "bob").AuthUserSetting.Password)
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Dim bob As CUserInfo = reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Single(Function(u) u.AuthUserSetting.UserName = "bob")
+        Assert.Equal("bob-2026", bob.AuthUserSetting.Password)
+    End Sub
+
+    <Fact>
+    Public Sub SpeedDialsOfAnOldDeviceAreAddedToTheFreeNumbersAndWritten()
+        ' The old device (stubs/OldDeviceImport): a PI3502 at 127.0.0.1 whose export holds two entries.
+        Dim oldDevices As String = Path.Combine(m_Folder, "old")
+        Directory.CreateDirectory(Path.Combine(oldDevices, "127.0.0.1"))
+        File.WriteAllText(Path.Combine(oldDevices, "127.0.0.1", "login.txt"), "secret")
+        File.WriteAllText(Path.Combine(oldDevices, "127.0.0.1", "PI3502_Abbr.txt"),
+                          String.Join(vbTab, {"1", "", "old@example.com", "Old office", "", "", "", "", "", "", "", "", "", "", "", "1"}) & vbCrLf &
+                          String.Join(vbTab, {"2", "", "desk@example.com", "Old desk", "", "", "", "", "", "", "", "", "", "", "", "1"}) & vbCrLf)
+        Environment.SetEnvironmentVariable("PSA_OLDDEVICE_DIR", oldDevices)
+        Try
+            WithTracks()
+            Dim view As FDeviceView = Open(NewPlugin())
+            Dim abbrView As Form = ShowFunction(view, CIT5Ph33PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+            Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_3_3"),
+                                                     Sub(dialog)
+                                                         Select Case dialog.Name
+                                                             Case "frmSelectDevice"
+                                                                 Find(Of RadioButton)(dialog, "rdoInputIp").Checked = True
+                                                                 Find(Of ComboBox)(dialog, "cmbSelectOLDDevice").SelectedItem = "PI3502"
+                                                                 Find(Of TextBox)(dialog, "txtIPAddr").Text = "127.0.0.1"
+                                                             Case "frmInputPassword"
+                                                                 ' A PsaTextBox, whose Text (Shadows) is its inner box's.
+                                                                 CObj(Assert.Single(dialog.Controls.Find("txtPassWord_Acs", True))).Text = "secret"
+                                                             Case "frmSelectABURecord"
+                                                                 For Each item As ListViewItem In Find(Of ListView)(dialog, "lstRecord").Items
+                                                                     item.Selected = True
+                                                                 Next
+                                                                 Find(Of Button)(dialog, "btnSelect").PerformClick()
+                                                         End Select
+                                                     End Sub)
+            Assert.Equal({"frmSelectDevice", "frmInputPassword", "frmSelectABURecord"}, asked)
+            ' The registered entries stay; the old ones fill the first free numbers, shown as added.
+            Assert.Equal({"Sales", "Support", "Accounts", "Old office", "Old desk"}, Column(Find(Of ListView)(abbrView, "lstAbbr"), 2))
+            Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+        Finally
+            Environment.SetEnvironmentVariable("PSA_OLDDEVICE_DIR", Nothing)
+        End Try
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"Sales", "Support", "Accounts", "Old office", "Old desk"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
+    End Sub
+
     ''' <summary>Clicks a menu item of the window (its name is the tail of its text's resource key).</summary>
     Private Shared Sub ClickMenu(ByVal view As FDeviceView, ByVal name As String)
         Dim items As Func(Of ToolStripItemCollection, IEnumerable(Of ToolStripMenuItem)) = Nothing

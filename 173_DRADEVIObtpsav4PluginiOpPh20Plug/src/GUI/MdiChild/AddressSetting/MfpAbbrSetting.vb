@@ -1,6 +1,14 @@
+' Plug-in 174 compiles this file too, with IT5PH33PLUGIN defined: its device data are V6.7's (MfpData).
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+#If IT5PH33PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
+Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
+#Else
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+#End If
 
 Namespace GUI.MdiChild.AddressSetting
     ''' <summary>
@@ -19,7 +27,7 @@ Namespace GUI.MdiChild.AddressSetting
         Friend WithEvents btnEdit_AcsD As New Button With {.Name = "btnEdit_AcsD", .Left = 8, .Top = 6, .Width = 100}
         Friend WithEvents btnDelete_Acs As New Button With {.Name = "btnDelete_Acs", .Left = 116, .Top = 6, .Width = 100}
 
-        Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As DataObjectV34.CDevice, ByVal _ParameterInfo As CParameterInfo)
+        Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As MfpData.CDevice, ByVal _ParameterInfo As CParameterInfo)
             MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)
             pnlTitle.Controls.AddRange(New Control() {lblTitle, lblDialItemCount})
             pnlButton.Controls.AddRange(New Control() {btnEdit_AcsD, btnDelete_Acs})
@@ -29,7 +37,7 @@ Namespace GUI.MdiChild.AddressSetting
             DispListView()
         End Sub
 
-        Private ReadOnly Property AbbrCollection() As DataObjectV34.Device.Address.CAbbrCollection
+        Private ReadOnly Property AbbrCollection() As MfpData.Device.Address.CAbbrCollection
             Get
                 Return m_DeviceInfo.DeviceData.Address.AbbrCollection
             End Get
@@ -42,7 +50,7 @@ Namespace GUI.MdiChild.AddressSetting
             lstAbbr.BeginUpdate()
             lstAbbr.Items.Clear()
             For i As Integer = 0 To AbbrCollection.Count - 1
-                Dim objAbbr As DataObjectV34.Device.Address.CAbbr = AbbrCollection(i)
+                Dim objAbbr As MfpData.Device.Address.CAbbr = AbbrCollection(i)
                 If objAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered OrElse objAbbr.EditFlag = CEnumDefine.EEditFlag.Deleted Then Continue For
                 Dim item As New ListViewItem(m_ParameterInfo.GetStatusMessage(objAbbr.EditFlag)) With {.Tag = i}
                 item.SubItems.Add(objAbbr.AbbrNo)

@@ -1,6 +1,14 @@
+' Plug-in 174 compiles this file too, with IT5PH33PLUGIN defined: its device data are V6.7's (MfpData).
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+#If IT5PH33PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
+Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
+#Else
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+#End If
 
 Namespace GUI.MdiChild.AddressSetting
     ''' <summary>
@@ -19,19 +27,23 @@ Namespace GUI.MdiChild.AddressSetting
         Friend WithEvents btnEdit_AcsD As New Button With {.Name = "btnEdit_AcsD", .Left = 8, .Top = 6, .Width = 100}
         Friend WithEvents btnDelete_Acs As New Button With {.Name = "btnDelete_Acs", .Left = 116, .Top = 6, .Width = 100}
 
-        Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As DataObjectV34.CDevice, ByVal _ParameterInfo As CParameterInfo)
+        Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As MfpData.CDevice, ByVal _ParameterInfo As CParameterInfo)
             MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)
             pnlTitle.Controls.AddRange(New Control() {Label3, lblGroupItemCount})
             pnlButton.Controls.AddRange(New Control() {btnEdit_AcsD, btnDelete_Acs})
             Me.Controls.AddRange(New Control() {lstGroup, pnlTitle, pnlButton})
             CFormUtility.SetControlStyle(Me, ToolTip1)
+#If IT5PH33PLUGIN Then
+            Utility.CGroupAbbr.ResetListColumns(Utility.CGroupAbbr.CreateListColumns(), lstGroup)
+#Else
             lstGroup.Columns.Add(CResource.GetResource("ListColumn_Status", "", ""), 65)
             lstGroup.Columns.Add(CResource.GetResource("ListColumn_GroupNo", "", ""), 60)
             lstGroup.Columns.Add(CResource.GetResource("ListColumn_GroupName", "", ""), 200)
+#End If
             ReDispListView()
         End Sub
 
-        Private ReadOnly Property GroupCollection() As DataObjectV34.Device.Address.CGroupAbbrCollection
+        Private ReadOnly Property GroupCollection() As MfpData.Device.Address.CGroupAbbrCollection
             Get
                 Return m_DeviceInfo.DeviceData.Address.GroupAbbrCollection
             End Get
@@ -44,7 +56,7 @@ Namespace GUI.MdiChild.AddressSetting
             lstGroup.BeginUpdate()
             lstGroup.Items.Clear()
             For i As Integer = 0 To GroupCollection.Count - 1
-                Dim objGroup As DataObjectV34.Device.Address.CGroupAbbr = GroupCollection(i)
+                Dim objGroup As MfpData.Device.Address.CGroupAbbr = GroupCollection(i)
                 If objGroup.EditFlag = CEnumDefine.EEditFlag.NotRegistered OrElse objGroup.EditFlag = CEnumDefine.EEditFlag.Deleted Then Continue For
                 Dim item As New ListViewItem(m_ParameterInfo.GetStatusMessage(objGroup.EditFlag)) With {.Tag = i}
                 item.SubItems.Add(objGroup.GroupAbbrNo)

@@ -5,8 +5,8 @@ Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
 Namespace GUI.MdiChild.AuthSetting
     ''' <summary>
     ''' The account-track list of the authentication settings: one row per registered track
-    ''' (its password masked first where the device counts by password); Delete marks the
-    ''' selected tracks deleted (the track editor is held nowhere in this part).
+    ''' (its password masked first where the device counts by password); Edit opens the track
+    ''' editor (173's), Delete marks the selected tracks deleted.
     ''' </summary>
     Public Class MfpTrackSetting
         Inherits AbstractMfpView
@@ -17,12 +17,13 @@ Namespace GUI.MdiChild.AuthSetting
         Friend lblTrackItemCount As New Label With {.Name = "lblTrackItemCount", .Left = 300, .Top = 6, .AutoSize = True}
         Friend WithEvents lstTrack As New ListView With {.Name = "lstTrack", .Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True, .HideSelection = False}
         Friend pnlButton As New Panel With {.Name = "pnlButton", .Dock = DockStyle.Bottom, .Height = 36}
-        Friend WithEvents btnDelete_Acs As New Button With {.Name = "btnDelete_Acs", .Left = 8, .Top = 6, .Width = 100}
+        Friend WithEvents btnEdit_AcsD As New Button With {.Name = "btnEdit_AcsD", .Left = 8, .Top = 6, .Width = 100}
+        Friend WithEvents btnDelete_Acs As New Button With {.Name = "btnDelete_Acs", .Left = 116, .Top = 6, .Width = 100}
 
         Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As DataObjectV67.CDevice, ByVal _ParameterInfo As CParameterInfo)
             MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)
             pnlTitle.Controls.AddRange(New Control() {lblTitle, lblTrackItemCount})
-            pnlButton.Controls.Add(btnDelete_Acs)
+            pnlButton.Controls.AddRange(New Control() {btnEdit_AcsD, btnDelete_Acs})
             Me.Controls.AddRange(New Control() {lstTrack, pnlTitle, pnlButton})
             CFormUtility.SetControlStyle(Me, ToolTip1)
             DispListView()
@@ -57,11 +58,27 @@ Namespace GUI.MdiChild.AuthSetting
         End Sub
 
         Public Sub SetButtonsEnabled()
+            btnEdit_AcsD.Enabled = lstTrack.SelectedItems.Count = 1
             btnDelete_Acs.Enabled = lstTrack.SelectedItems.Count > 0
         End Sub
 
         Private Sub lstTrack_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles lstTrack.SelectedIndexChanged
             SetButtonsEnabled()
+        End Sub
+
+        Private Sub btnEdit_AcsD_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnEdit_AcsD.Click, lstTrack.DoubleClick
+            If lstTrack.SelectedItems.Count <> 1 Then Return
+            Dim intIndex As Integer = CInt(lstTrack.SelectedItems(0).Tag)
+            Using objEdit As New Setting.Authentication.Track.FEdit(m_ParameterInfo, m_DeviceInfo, True)
+                objEdit.ListIndex = intIndex
+                objEdit.EditTrackInfo = TrackCollection(intIndex).Copy()
+                If objEdit.ShowDialog() = DialogResult.OK Then
+                    If objEdit.EditTrackInfo.EditFlag = CEnumDefine.EEditFlag.Registered Then objEdit.EditTrackInfo.EditFlag = CEnumDefine.EEditFlag.Modified
+                    TrackCollection(intIndex) = objEdit.EditTrackInfo
+                    DispListView()
+                    m_ParameterInfo.UpdateTree(m_DeviceInfo)
+                End If
+            End Using
         End Sub
 
         Private Sub btnDelete_Acs_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDelete_Acs.Click

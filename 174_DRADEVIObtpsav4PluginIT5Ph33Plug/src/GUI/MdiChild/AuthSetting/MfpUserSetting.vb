@@ -4,8 +4,8 @@ Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
 
 Namespace GUI.MdiChild.AuthSetting
     ''' <summary>
-    ''' The user list of the authentication settings: one row per registered user; Delete marks
-    ''' the selected users deleted (the user editor is held nowhere in this part).
+    ''' The user list of the authentication settings: one row per registered user; Edit opens the
+    ''' user editor (173's), Delete marks the selected users deleted.
     ''' </summary>
     Public Class MfpUserSetting
         Inherits AbstractMfpView
@@ -16,12 +16,13 @@ Namespace GUI.MdiChild.AuthSetting
         Friend lblUserItemCount As New Label With {.Name = "lblUserItemCount", .Left = 300, .Top = 6, .AutoSize = True}
         Friend WithEvents lstUser As New ListView With {.Name = "lstUser", .Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True, .HideSelection = False}
         Friend pnlButton As New Panel With {.Name = "pnlButton", .Dock = DockStyle.Bottom, .Height = 36}
-        Friend WithEvents btnDelete_Acs As New Button With {.Name = "btnDelete_Acs", .Left = 8, .Top = 6, .Width = 100}
+        Friend WithEvents btnEdit_AcsD As New Button With {.Name = "btnEdit_AcsD", .Left = 8, .Top = 6, .Width = 100}
+        Friend WithEvents btnDelete_Acs As New Button With {.Name = "btnDelete_Acs", .Left = 116, .Top = 6, .Width = 100}
 
         Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As DataObjectV67.CDevice, ByVal _ParameterInfo As CParameterInfo)
             MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)
             pnlTitle.Controls.AddRange(New Control() {lblTitle, lblUserItemCount})
-            pnlButton.Controls.Add(btnDelete_Acs)
+            pnlButton.Controls.AddRange(New Control() {btnEdit_AcsD, btnDelete_Acs})
             Me.Controls.AddRange(New Control() {lstUser, pnlTitle, pnlButton})
             CFormUtility.SetControlStyle(Me, ToolTip1)
             Utility.CUser.ResetListColumns(Utility.CUser.CreateListColumns(m_DeviceInfo.IsMonoMachine), lstUser)
@@ -55,11 +56,27 @@ Namespace GUI.MdiChild.AuthSetting
         End Sub
 
         Public Sub SetButtonsEnabled()
+            btnEdit_AcsD.Enabled = lstUser.SelectedItems.Count = 1
             btnDelete_Acs.Enabled = lstUser.SelectedItems.Count > 0
         End Sub
 
         Private Sub lstUser_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles lstUser.SelectedIndexChanged
             SetButtonsEnabled()
+        End Sub
+
+        Private Sub btnEdit_AcsD_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnEdit_AcsD.Click, lstUser.DoubleClick
+            If lstUser.SelectedItems.Count <> 1 Then Return
+            Dim intIndex As Integer = CInt(lstUser.SelectedItems(0).Tag)
+            Using objEdit As New Setting.Authentication.User.FEdit(m_ParameterInfo, m_DeviceInfo, True)
+                objEdit.ListIndex = intIndex
+                objEdit.EditUserInfo = UserCollection(intIndex).Copy()
+                If objEdit.ShowDialog() = DialogResult.OK Then
+                    If objEdit.EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Registered Then objEdit.EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified
+                    UserCollection(intIndex) = objEdit.EditUserInfo
+                    DispListView()
+                    m_ParameterInfo.UpdateTree(m_DeviceInfo)
+                End If
+            End Using
         End Sub
 
         Private Sub btnDelete_Acs_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDelete_Acs.Click

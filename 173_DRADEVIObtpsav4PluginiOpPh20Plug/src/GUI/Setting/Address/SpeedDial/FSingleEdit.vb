@@ -1,4 +1,11 @@
+' Plug-in 174 compiles this file too, with IT5PH33PLUGIN defined: its device data are V6.7's (MfpData).
+#If IT5PH33PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
+#Else
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+#End If
 
 Namespace GUI.Setting.Address.SpeedDial
     ''' <summary>
@@ -14,9 +21,9 @@ Namespace GUI.Setting.Address.SpeedDial
         Friend txtSearchKey As New TextBox With {.Name = "txtSearchKey", .Left = 140, .Top = 44, .Width = 220}
         Friend WithEvents btnOK_Acs As New Button With {.Name = "btnOK_Acs", .Left = 180, .Top = 84, .Width = 88}
         Friend btnCancel_Acs As New Button With {.Name = "btnCancel_Acs", .Left = 276, .Top = 84, .Width = 88, .DialogResult = DialogResult.Cancel}
-        Private myEditAbbr As DataObjectV34.Device.Address.CAbbr
+        Private myEditAbbr As MfpData.Device.Address.CAbbr
 
-        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV34.CDevice)
+        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As MfpData.CDevice)
             Me.Name = "FSingleEdit"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
             Me.ClientSize = New Drawing.Size(380, 124)
@@ -26,11 +33,11 @@ Namespace GUI.Setting.Address.SpeedDial
             CFormUtility.SetControlStyle(Me, ToolTip1)
         End Sub
 
-        Public Property EditAbbr() As DataObjectV34.Device.Address.CAbbr
+        Public Property EditAbbr() As MfpData.Device.Address.CAbbr
             Get
                 Return myEditAbbr
             End Get
-            Set(ByVal value As DataObjectV34.Device.Address.CAbbr)
+            Set(ByVal value As MfpData.Device.Address.CAbbr)
                 myEditAbbr = value
                 txtName.Text = value.Name
                 txtSearchKey.Text = value.SearchKey

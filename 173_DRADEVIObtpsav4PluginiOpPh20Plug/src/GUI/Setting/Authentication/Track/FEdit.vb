@@ -1,4 +1,11 @@
+' Plug-in 174 compiles this file too, with IT5PH33PLUGIN defined: its device data are V6.7's (MfpData).
+#If IT5PH33PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
+#Else
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+#End If
 
 Namespace GUI.Setting.Authentication.Track
     ''' <summary>
@@ -17,15 +24,15 @@ Namespace GUI.Setting.Authentication.Track
         Friend txtPassword As New TextBox With {.Name = "txtPassword", .Left = 140, .Top = 76, .Width = 220, .UseSystemPasswordChar = True}
         Friend WithEvents btnOK_Acs As New Button With {.Name = "btnOK_Acs", .Left = 180, .Top = 116, .Width = 88}
         Friend btnCancel_Acs As New Button With {.Name = "btnCancel_Acs", .Left = 276, .Top = 116, .Width = 88, .DialogResult = DialogResult.Cancel}
-        Private myEditTrackInfo As DataObjectV34.Device.UserAuth.CTrackInfo
+        Private myEditTrackInfo As MfpData.Device.UserAuth.CTrackInfo
         Private mySingle As Boolean
 
         Public Property ListIndex() As Integer
-        Public Property OriginalTrackInfo() As DataObjectV34.Device.UserAuth.CTrackInfo
+        Public Property OriginalTrackInfo() As MfpData.Device.UserAuth.CTrackInfo
         Public Property TrackBoxCount() As Integer
         Public Property EditState() As Parameter.CTrackEditState
 
-        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV34.CDevice, ByVal _Single As Boolean)
+        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As MfpData.CDevice, ByVal _Single As Boolean)
             mySingle = _Single
             Me.Name = "FEdit"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
@@ -38,11 +45,11 @@ Namespace GUI.Setting.Authentication.Track
             CFormUtility.SetControlStyle(Me, ToolTip1)
         End Sub
 
-        Public Property EditTrackInfo() As DataObjectV34.Device.UserAuth.CTrackInfo
+        Public Property EditTrackInfo() As MfpData.Device.UserAuth.CTrackInfo
             Get
                 Return myEditTrackInfo
             End Get
-            Set(ByVal value As DataObjectV34.Device.UserAuth.CTrackInfo)
+            Set(ByVal value As MfpData.Device.UserAuth.CTrackInfo)
                 myEditTrackInfo = value
                 txtTrackID.Text = value.TrackSetting.TrackID
                 txtTrackName.Text = value.TrackSetting.TrackName

@@ -1,4 +1,11 @@
+' Plug-in 174 compiles this file too, with IT5PH33PLUGIN defined: its device data are V6.7's (MfpData).
+#If IT5PH33PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
+#Else
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+#End If
 
 Namespace GUI.Setting.Authentication.User
     ''' <summary>
@@ -15,16 +22,19 @@ Namespace GUI.Setting.Authentication.User
         Friend txtPassword As New TextBox With {.Name = "txtPassword", .Left = 140, .Top = 44, .Width = 220, .UseSystemPasswordChar = True}
         Friend WithEvents btnOK_Acs As New Button With {.Name = "btnOK_Acs", .Left = 180, .Top = 84, .Width = 88}
         Friend btnCancel_Acs As New Button With {.Name = "btnCancel_Acs", .Left = 276, .Top = 84, .Width = 88, .DialogResult = DialogResult.Cancel}
-        Private myEditUserInfo As DataObjectV34.Device.UserAuth.CUserInfo
+        Private myEditUserInfo As MfpData.Device.UserAuth.CUserInfo
         Private mySingle As Boolean
 
         Public Property ListIndex() As Integer
-        Public Property TrackInfoCollection() As DataObjectV34.Device.UserAuth.CTrackInfoCollection
-        Public Property OriginalUserInfo() As DataObjectV34.Device.UserAuth.CUserInfo
+        Public Property TrackInfoCollection() As MfpData.Device.UserAuth.CTrackInfoCollection
+        Public Property OriginalUserInfo() As MfpData.Device.UserAuth.CUserInfo
         Public Property UserBoxCount() As Integer
+#If Not IT5PH33PLUGIN Then
+        ' Plug-in 174 edits one user at a time (its part holds no CUserEditState).
         Public Property EditState() As Parameter.CUserEditState
+#End If
 
-        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV34.CDevice, ByVal _Single As Boolean)
+        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As MfpData.CDevice, ByVal _Single As Boolean)
             mySingle = _Single
             Me.Name = "FEdit"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
@@ -36,11 +46,11 @@ Namespace GUI.Setting.Authentication.User
             CFormUtility.SetControlStyle(Me, ToolTip1)
         End Sub
 
-        Public Property EditUserInfo() As DataObjectV34.Device.UserAuth.CUserInfo
+        Public Property EditUserInfo() As MfpData.Device.UserAuth.CUserInfo
             Get
                 Return myEditUserInfo
             End Get
-            Set(ByVal value As DataObjectV34.Device.UserAuth.CUserInfo)
+            Set(ByVal value As MfpData.Device.UserAuth.CUserInfo)
                 myEditUserInfo = value
                 txtUserName.Text = value.AuthUserSetting.UserName
                 txtPassword.Text = value.AuthUserSetting.Password
@@ -52,8 +62,10 @@ Namespace GUI.Setting.Authentication.User
                 If mySingle Then .UserName = txtUserName.Text
                 .Password = txtPassword.Text
             End With
+#If Not IT5PH33PLUGIN Then
             ' Editing several at once, the password typed here goes to each of them.
             If Not mySingle AndAlso txtPassword.Modified Then EditState.PasswordText.CheckState = CheckState.Checked
+#End If
             Me.DialogResult = DialogResult.OK
         End Sub
 
