@@ -278,6 +278,27 @@ Public Class Plugin174Tests
     End Function
 
     <Fact>
+    Public Sub ChangeAuthModeWizardWritesTheNewMode()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Assert.Equal(CAuthSetting.EAuthModeSimple_MideVan.UserAuth, view.TargetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
+        Dim tree As TreeView = Find(Of TreeView)(view, "tvwFunction")
+        tree.SelectedNode = Assert.Single(Flatten(tree.Nodes), Function(n) CIT5Ph33PluginTypes.FunctionTreeNodeType.AuthRootType.Equals(n.Tag))
+        Application.DoEvents()
+        ' The mode page lists the modes the device may change to; user authentication with account tracks is chosen.
+        Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_7"),
+                                                 Sub(dialog)
+                                                     For Each list As ListView In dialog.Controls.Find("lstAuthTemplate", True)
+                                                         list.Items.Cast(Of ListViewItem).Single(Function(i) CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack.Equals(i.Tag)).Selected = True
+                                                     Next
+                                                 End Sub)
+        Assert.Contains("FWizardMain", asked)
+        Assert.Equal(CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, view.TargetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal(CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, reopened.TargetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
+    End Sub
+
+    <Fact>
     Public Sub AddressBookImportedFromABackupFileWithItsKeyAndRefusedWithAWrongKey()
         Dim plugin As CIT5Ph33Plugin = NewPlugin()
         Dim view As FDeviceView = Open(plugin)

@@ -23,13 +23,14 @@ Namespace GUI.Main
         Friend WithEvents mnuFileImportFromFileAll As New ToolStripMenuItem
         ' Items that CMenu switches and whose windows or imports are held nowhere: never shown.
         Friend mnuFileImportFromDevice, mnuFileImportFromLDAP, mnuFileImportFromICCardFile, mnuFileImportFromICCardFileSerial, mnuFileImportFromHidICCardFile, mnuFileImportRtua, mnuFileExportRtua As New ToolStripMenuItem
-        Friend mnuAbbrSetting, mnuAddressSettingClear, mnuAuthSetting, mnuAuthModeChange, mnuAuthCounterDivisionChange, mnuClearCounter, mnuClearCounterUser, mnuClearCounterTrack, mnuSettingLimit, mnuSettingLimitUser, mnuSettingLimitTrack As New ToolStripMenuItem
+        Friend mnuAbbrSetting, mnuAddressSettingClear, mnuAuthSetting, mnuAuthCounterDivisionChange, mnuClearCounter, mnuClearCounterUser, mnuClearCounterTrack, mnuSettingLimit, mnuSettingLimitUser, mnuSettingLimitTrack As New ToolStripMenuItem
         Friend mnuFileExport As New ToolStripMenuItem
         Friend WithEvents mnuFileExportAddress As New ToolStripMenuItem
         Friend WithEvents mnuFileExportUser As New ToolStripMenuItem
         Friend WithEvents mnuFileExportTrack As New ToolStripMenuItem
         Friend WithEvents mnuFileExportAll As New ToolStripMenuItem
         Friend WithEvents mnuAuthRestore As New ToolStripMenuItem
+        Friend WithEvents mnuAuthModeChange As New ToolStripMenuItem
         Friend WithEvents mnuFileClose As New ToolStripMenuItem
         Friend mnuEdit As New ToolStripMenuItem
         Friend WithEvents mnuEditAdd As New ToolStripMenuItem
@@ -90,6 +91,7 @@ Namespace GUI.Main
             AddMenu(mnuFileExport, mnuFileExportAll, "GUI.Main.FDeviceView.MenuItem_0_4_3")           ' All
             mnuFile.DropDownItems.Add(New ToolStripSeparator)
             AddMenu(mnuFile, mnuAuthRestore, "GUI.Main.FDeviceView.MenuItem_0_6")                     ' Restore auth settings
+            AddMenu(mnuFile, mnuAuthModeChange, "GUI.Main.FDeviceView.MenuItem_0_7")                  ' Change auth mode
             mnuFile.DropDownItems.Add(New ToolStripSeparator)
             AddMenu(mnuFile, mnuFileClose, "GUI.Main.FDeviceView.MenuItem_0_10")                      ' Close
             AddMenu(Nothing, mnuEdit, "GUI.Main.FDeviceView.MenuItem_1")                              ' Edit
@@ -415,6 +417,18 @@ Namespace GUI.Main
             If Not control.Execute() Then Return
             Me.TargetDeviceManagementInfo = control.ResultManagementInfo
             Me.TargetDevice = control.ResultDevice
+            BuildFunctionTree()
+        End Sub
+
+        ''' <summary>
+        ''' Changes the device's authentication mode through the change-auth-mode wizard (offered on
+        ''' the auth root) and shows what the device holds after it.
+        ''' </summary>
+        Private Sub ChangeAuthMode(ByVal sender As Object, ByVal e As EventArgs) Handles mnuAuthModeChange.Click
+            Dim wizard As New ChangeAuthMode.CWizardControl(Me.TargetDeviceManagementInfo, Me.TargetDevice, GetTemplate(), Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath)
+            If Not wizard.Execute() Then Return
+            Me.TargetDeviceManagementInfo = wizard.ResultManagementInfo
+            Me.TargetDevice = wizard.ResultDevice
             BuildFunctionTree()
         End Sub
 

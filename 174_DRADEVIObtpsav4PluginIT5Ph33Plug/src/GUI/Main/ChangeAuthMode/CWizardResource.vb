@@ -11,30 +11,30 @@ Public Class CWizardResource
     ''' <param name="SimpleAuthenticateMode"></param>
     ''' <returns></returns>
     Public Shared Function GetAuthModeDisplayExpression(ByVal SimpleAuthenticateMode As v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple) As String
-        ' NO_SETTING_VALUE and any value not listed both give an empty string, so a blank box
+        ' ErrorMode and any value not listed both give an empty string, so a blank box
         ' cannot tell the two apart.
         Select Case SimpleAuthenticateMode
-            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.NONE
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                 Return Library.CResource.GetResource("AuthModeSimple_None", "", "")
 
-            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.TRACK_ACCOUNT
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                 Return Library.CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
 
-            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.TRACK_PASSWD_ONLY
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                 Return Library.CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
 
-            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.USER_AUTH_DEVICE
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                 Return Library.CResource.GetResource("AuthModeSimple_UserAuth_Device", "", "")
 
-            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.USER_AUTH_TRACK
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
 
                 'IT5追加LDAP追加
-            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.MIDDLE_SERVER
-                ' Same resource key as MIDDLE_SERVER in the _MideVan mapping, so both mode types
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
+                ' Same resource key as MiddleServer in the _MideVan mapping, so both mode types
                 ' show the same text.
                 Return Library.CResource.GetResource("AuthModeSimple_MiddleServer", "", "")
-            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.NO_SETTING_VALUE
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
                 Return ""
             Case Else
                 Return ""
@@ -51,45 +51,45 @@ Public Class CWizardResource
         ' Mapping for the _MideVan mode type, which has more modes (server and external server
         ' variants) than EAuthModeSimple.
         Select Case SimpleAuthenticateMode_MideVan
-            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.NONE
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None
                 Return Library.CResource.GetResource("AuthModeSimple_None", "", "")
 
-            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TRACK_ACCOUNT
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
                 Return Library.CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
 
-            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TRACK_PASSWD_ONLY
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                 Return Library.CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
 
-            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.USER_AUTH_DEVICE
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth
                 Return Library.CResource.GetResource("AuthModeSimple_UserAuth_Device", "", "")
 
-            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.USER_AUTH_TRACK
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                 ' Uses its own _MideVan key, unlike the other shared modes here, whose keys match
                 ' GetAuthModeDisplayExpression.
                 Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrack_MideVan", "", "")
 
-            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SERVER
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server
                 Return Library.CResource.GetResource("AuthModeSimple_Server", "", "")
 
-            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TRACK_SERVER
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                 Return Library.CResource.GetResource("AuthModeSimple_TrackAndServer", "", "")
 
-            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TRACK_USER_SVR
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                 Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrackAndServer", "", "")
 
-            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.USER_AUTH_SVR
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer
                 Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndServer", "", "")
 
-            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MIDDLE_SERVER
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                 Return Library.CResource.GetResource("AuthModeSimple_MiddleServer", "", "")
 
-            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.USER_AUTH_EXTSVR
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                 Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndExtServer", "", "")
 
-            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.USER_AUTH_TRACK_EXTSVR
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                 Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrackAndExtServer", "", "")
 
-            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.NO_SETTING_VALUE
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ErrorMode
                 Return ""
 
             Case Else

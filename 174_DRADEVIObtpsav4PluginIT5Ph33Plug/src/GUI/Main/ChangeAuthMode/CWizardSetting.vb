@@ -20,9 +20,9 @@ Public Class CWizardSetting
     Private m_CanSetBoxDeleteOpt As Boolean = False
     Private m_logFileName As String
     ''' <summary>
-    ''' Stays NO_SETTING_VALUE until a panel sets it, which shows as an empty mode text.
+    ''' Stays ErrorMode until a panel sets it, which shows as an empty mode text.
     ''' </summary>
-    Private m_AffterSimpleAuthenticateMode As v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan = v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.NO_SETTING_VALUE
+    Private m_AffterSimpleAuthenticateMode As v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan = v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ErrorMode
     
     ' 割り当てユーザ数
     Public Const DEFAULTASSIGNEDAUTHUSER As Integer = 800       ' デフォルトユーザ数(HDD ON時)
@@ -174,7 +174,7 @@ Public Class CWizardSetting
         End Get
 
         Set(ByVal Value As v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan)
-            ' Any value of the enum is accepted, including NO_SETTING_VALUE.
+            ' Any value of the enum is accepted, including ErrorMode.
             m_AffterSimpleAuthenticateMode = Value
         End Set
     End Property

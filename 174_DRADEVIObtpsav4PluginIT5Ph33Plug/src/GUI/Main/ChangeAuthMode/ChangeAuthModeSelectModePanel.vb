@@ -172,120 +172,120 @@ Partial Public Class ChangeAuthModeSelectModePanel
         ' empty, so nothing can be selected and Next is refused.
         Select Case Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan
             Case 0, 1, 2, 3, 4
-                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SimpleAuth)) Then
+                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth)) Then
                     Dim Item As ListViewItem
-                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SimpleAuth)
+                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth)
                     Item = Me.lstAuthTemplate.Items.Add(strItemName)
-                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SimpleAuth
+                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth
                 End If
-                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.BasicAuth)) Then
+                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack)) Then
                     Dim Item As ListViewItem
-                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.BasicAuth)
+                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack)
                     Item = Me.lstAuthTemplate.Items.Add(strItemName)
-                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.BasicAuth
+                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                 End If
-                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.WindowsAuth)) Then
+                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount)) Then
                     Dim Item As ListViewItem
-                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.WindowsAuth)
+                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount)
                     Item = Me.lstAuthTemplate.Items.Add(strItemName)
-                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.WindowsAuth
+                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
                 End If
-                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LDAPAuth)) Then
+                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly)) Then
                     Dim Item As ListViewItem
-                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LDAPAuth)
+                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly)
                     Item = Me.lstAuthTemplate.Items.Add(strItemName)
-                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LDAPAuth
+                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                 End If
 
-                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Off)) Then
+                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None)) Then
                     Dim Item As ListViewItem
-                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Off)
+                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None)
                     Item = Me.lstAuthTemplate.Items.Add(strItemName)
-                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Off
+                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None
                 End If
 
             Case 6, 7
-                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LdapAuth_ZsrBK)) Then
+                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server)) Then
                     Dim Item As ListViewItem
-                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LdapAuth_ZsrBK)
+                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server)
                     Item = Me.lstAuthTemplate.Items.Add(strItemName)
-                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LdapAuth_ZsrBK
+                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server
                 End If
 
-                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.BoxAuth_ZsrBK)) Then
+                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer)) Then
                     Dim Item As ListViewItem
-                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.BoxAuth_ZsrBK)
+                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer)
                     Item = Me.lstAuthTemplate.Items.Add(strItemName)
-                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.BoxAuth_ZsrBK
+                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                 End If
 
                 ' When the device is in PKI mode, only the two candidates above are offered.
-                ' Otherwise Windows, LDAP and Off are added with no check against the current
+                ' Otherwise TrackAccount, TrackPasswordOnly and None are added with no check against the current
                 ' mode.
                 If (Me.m_WizardSetting.Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Security.IsPkiMode) Then
 
                 Else
-                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.WindowsAuth)
+                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount)
                     Dim Item As ListViewItem
                     Item = Me.lstAuthTemplate.Items.Add(strItemName)
-                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.WindowsAuth
+                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
 
-                    strItemName = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LDAPAuth)
+                    strItemName = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly)
                     Item = Me.lstAuthTemplate.Items.Add(strItemName)
-                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LDAPAuth
+                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
 
-                    strItemName = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Off)
+                    strItemName = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None)
                     Item = Me.lstAuthTemplate.Items.Add(strItemName)
-                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Off
+                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None
                 End If
 
             Case 8, 9
-                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SimpleAuthNoDev_MideVan)) Then
-                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SimpleAuthNoDev_MideVan)
+                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer)) Then
+                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer)
                     Dim Item As ListViewItem
                     Item = Me.lstAuthTemplate.Items.Add(strItemName)
-                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SimpleAuthNoDev_MideVan
+                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer
                 End If
 
-                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.BasicAuthNoDev_MideVan)) Then
-                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.BasicAuthNoDev_MideVan)
+                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer)) Then
+                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer)
                     Dim Item As ListViewItem
                     Item = Me.lstAuthTemplate.Items.Add(strItemName)
-                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.BasicAuthNoDev_MideVan
+                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                 End If
-                ' Windows, LDAP and Off are always added for values 8 and 9, whatever the current
+                ' TrackAccount, TrackPasswordOnly and None are always added for values 8 and 9, whatever the current
                 ' mode is.
-                Dim strOtherItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.WindowsAuth)
+                Dim strOtherItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount)
                 Dim OtherItem As ListViewItem
                 OtherItem = Me.lstAuthTemplate.Items.Add(strOtherItemName)
-                OtherItem.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.WindowsAuth
+                OtherItem.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
 
-                strOtherItemName = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LDAPAuth)
+                strOtherItemName = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly)
                 OtherItem = Me.lstAuthTemplate.Items.Add(strOtherItemName)
-                OtherItem.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LDAPAuth
+                OtherItem.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
 
-                strOtherItemName = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Off)
+                strOtherItemName = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None)
                 OtherItem = Me.lstAuthTemplate.Items.Add(strOtherItemName)
-                OtherItem.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Off
+                OtherItem.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None
 
             Case 5, 10, 11
-                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ExAuth)) Then
+                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer)) Then
                     Dim Item As ListViewItem
-                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ExAuth)
+                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer)
                     Item = Me.lstAuthTemplate.Items.Add(strItemName)
-                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ExAuth
+                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                 End If
-                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ExSimpleAuth)) Then
+                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer)) Then
                     Dim Item As ListViewItem
-                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ExSimpleAuth)
+                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer)
                     Item = Me.lstAuthTemplate.Items.Add(strItemName)
-                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ExSimpleAuth
+                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                 End If
-                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ExBasicAuth)) Then
+                If Not (Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan.Equals(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer)) Then
                     Dim Item As ListViewItem
-                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ExBasicAuth)
+                    Dim strItemName As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer)
                     Item = Me.lstAuthTemplate.Items.Add(strItemName)
-                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ExBasicAuth
+                    Item.Tag = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                 End If
 
         End Select
@@ -338,9 +338,9 @@ Partial Public Class ChangeAuthModeSelectModePanel
             Exit Sub
         End If
         Select Case Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan
-            ' When the current mode is Off or External, there are no personal boxes to convert, so
+            ' When the current mode is None or MiddleServer, there are no personal boxes to convert, so
             ' the options stay disabled even for a valid selection.
-            Case FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Off, FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.External_MideVan
+            Case FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None, FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                 Me.ChgBoxOptionEnable(False)
                 Return
         End Select
@@ -353,55 +353,55 @@ Partial Public Class ChangeAuthModeSelectModePanel
         End If
 
         ' Options are enabled only for the listed pairs of current mode and target mode. A case
-        ' whose pair does not match falls through to the final disable. Basic, Box and BasicNoDev
+        ' whose pair does not match falls through to the final disable. UserAuthAndTrack, TrackAndServer and UserAuthAndTrackAndServer
         ' enable the options for every target.
         Select Case Me.m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan
-            Case FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.WindowsAuth, FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LDAPAuth
-                If (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SimpleAuth) OrElse _
-                    (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Off) Then
+            Case FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount, FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
+                If (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth) OrElse _
+                    (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None) Then
 
                     Me.ChgBoxOptionEnable(True)
                     Return
                 End If
-            Case FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SimpleAuth
-                If (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.WindowsAuth) OrElse _
-                    (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LDAPAuth) OrElse _
-                    (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Off) Then
+            Case FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth
+                If (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount) OrElse _
+                    (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly) OrElse _
+                    (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None) Then
 
                     Me.ChgBoxOptionEnable(True)
                     Return
                 End If
-            Case FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SimpleAuthNoDev_MideVan
-                If (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.WindowsAuth) OrElse _
-                    (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LDAPAuth) OrElse _
-                    (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Off) Then
+            Case FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer
+                If (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount) OrElse _
+                    (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly) OrElse _
+                    (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None) Then
 
                     Me.ChgBoxOptionEnable(True)
                     Return
                 End If
-            Case FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LdapAuth_ZsrBK
-                If (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.WindowsAuth) OrElse _
-                    (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LDAPAuth) OrElse _
-                    (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Off) Then
+            Case FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server
+                If (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount) OrElse _
+                    (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly) OrElse _
+                    (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None) Then
 
                     Me.ChgBoxOptionEnable(True)
                     Return
                 End If
-            Case FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ExSimpleAuth
-                If (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ExAuth) Then
+            Case FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
+                If (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer) Then
 
                     Me.ChgBoxOptionEnable(True)
                     Return
                 End If
-            Case FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ExBasicAuth
-                If (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ExAuth) OrElse _
-                    (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ExSimpleAuth) Then
+            Case FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
+                If (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer) OrElse _
+                    (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer) Then
 
                     Me.ChgBoxOptionEnable(True)
                     Return
                 End If
-            Case FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.BasicAuth, FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.BoxAuth_ZsrBK _
-                , FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.BasicAuthNoDev_MideVan
+            Case FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer _
+                , FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                 Me.ChgBoxOptionEnable(True)
                 Return
             Case Else
@@ -482,7 +482,7 @@ Partial Public Class ChangeAuthModeSelectModePanel
 
     ''' <summary>
     ''' An entry list counts as full when its count is at least the maximum. For example, a maximum
-    ''' of 1000 with 1000 users gives True. Modes other than SimpleAuth, WindowsAuth and LDAPAuth
+    ''' of 1000 with 1000 users gives True. Modes other than UserAuth, TrackAccount and TrackPasswordOnly
     ''' always give False.
     ''' </summary>
     Private Function isFullEntry(ByVal _DeviceData As FwDataObjectV67.Device.CDeviceData) As Boolean
@@ -490,19 +490,19 @@ Partial Public Class ChangeAuthModeSelectModePanel
         Dim MaxEntry As Integer
         ' This uses EAuthModeSimple and SimpleAuthenticateMode, not the _MideVan pair used elsewhere
         ' in this panel.
-        If (_DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.SimpleAuth) Then
+        If (_DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth) Then
 
-            ' SimpleAuth is checked against the user list limit.
+            ' UserAuth is checked against the user list limit.
             MaxEntry = _DeviceData.Authentication.GetUserMaxEntryCount
             ' ユーザー認証
             If (_DeviceData.Authentication.UserCollection.GetEntryCount >= MaxEntry) Then
 
                 Return True
             End If
-        ElseIf (_DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.WindowsAuth) OrElse _
-            (_DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.LDAPAuth) Then
+        ElseIf (_DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount) OrElse _
+            (_DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly) Then
 
-            ' Windows and LDAP are checked against the track list limit.
+            ' TrackAccount and TrackPasswordOnly are checked against the track list limit.
             MaxEntry = _DeviceData.Authentication.GetTrackMaxEntryCount
             ' トラック認証
             If (_DeviceData.Authentication.TrackCollection.GetEntryCount >= MaxEntry) Then
@@ -550,15 +550,15 @@ Partial Public Class ChangeAuthModeSelectModePanel
     Private Function chkVendorKM() As Boolean
 
         ' An exact, case-sensitive match on "VendorKM" rejects six of the target modes. Any other
-        ' key mode accepts every target. For example, with VendorKM, choosing LDAP gives False and
+        ' key mode accepts every target. For example, with VendorKM, choosing TrackPasswordOnly gives False and
         ' Next is refused.
         If (Me.m_WizardSetting.Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.SystemPermanentSetting.KeyMode.Equals("VendorKM")) Then
-            If ((Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.BasicAuth) _
-                OrElse (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.BoxAuth_ZsrBK) _
-                OrElse (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.BasicAuthNoDev_MideVan) _
-                OrElse (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.WindowsAuth) _
-                OrElse (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ExBasicAuth) _
-                OrElse (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LDAPAuth)) Then
+            If ((Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack) _
+                OrElse (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer) _
+                OrElse (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer) _
+                OrElse (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount) _
+                OrElse (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer) _
+                OrElse (Me.m_WizardSetting.AffterSimpleAuthenticateMode = FwDataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly)) Then
 
                 Return False
             End If

@@ -88,7 +88,7 @@ Public Class ChangeAuthModeWriteStartPanel
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <remarks></remarks>
-    Public Event OnButtonEnableChanged(ByVal sender As Object) Implements IWizardPanel.OnButtonEnableChanged
+    Public Event OnButtonEnableChanged() Implements IWizardPanel.OnButtonEnableChanged
 #End Region
 
     ''' <summary>
@@ -103,7 +103,7 @@ Public Class ChangeAuthModeWriteStartPanel
         ' throws on Load.
         txtAuthModeBefore.Text = CWizardResource.GetAuthModeDisplayExpression_MideVan(m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
 
-        ' If no earlier step set the new mode, it is still NO_SETTING_VALUE and this box stays
+        ' If no earlier step set the new mode, it is still ErrorMode and this box stays
         ' empty.
         txtAuthModeAfter.Text = CWizardResource.GetAuthModeDisplayExpression_MideVan(m_WizardSetting.AffterSimpleAuthenticateMode)
 
@@ -144,5 +144,47 @@ Public Class ChangeAuthModeWriteStartPanel
         ' Always lets the wizard move on; the message box title is not used here.
         Return True
     End Function
+    ''' <summary>
+    ''' Sets the new mode in the data to write (DeviceData): the auth and track types by which
+    ''' V6.7's CAuthSetting reads that mode back, and the box option the mode page chose.
+    ''' </summary>
+    Private Sub SetDeDeviceData()
+        Dim strAuthType As String = "None"
+        Dim strTrackType As String = "None"
+        Select Case m_WizardSetting.AffterSimpleAuthenticateMode
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth
+                strAuthType = "Device"
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
+                strAuthType = "Device" : strTrackType = "OnWithUserAuthentication"
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
+                strTrackType = "AccountPassword"
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
+                strTrackType = "Password"
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server
+                strAuthType = "Server"
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
+                strAuthType = "Server" : strTrackType = "OnWithUserAuthentication"
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer
+                strAuthType = "DeviceAndServer"
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
+                strAuthType = "DeviceAndServer" : strTrackType = "OnWithUserAuthentication"
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
+                strAuthType = "MiddleServer"
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
+                strAuthType = "DeviceAndExtServer"
+            Case v4.DataObjectV67.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
+                strAuthType = "DeviceAndExtServer" : strTrackType = "OnWithUserAuthentication"
+        End Select
+        With m_WizardSetting.Device.DeviceData.Authentication.AuthSetting
+            .AuthMode.AuthType = strAuthType
+            .TrackMode.TrackType = strTrackType
+            .BoxOperation = m_WizardSetting.BoxDeleteOption
+        End With
+        txtBoxDeleteOption.Visible = m_WizardSetting.CanSetBoxDeleteOption
+        lblBoxDeleteOption.Visible = m_WizardSetting.CanSetBoxDeleteOption
+        If m_WizardSetting.BoxDeleteOption = "Delete" OrElse m_WizardSetting.BoxDeleteOption = "Public" Then
+            txtBoxDeleteOption.Text = Library.CResource.GetResource("BoxOperation_" & m_WizardSetting.BoxDeleteOption, "", "")
+        End If
+    End Sub
 End Class
 End Namespace
