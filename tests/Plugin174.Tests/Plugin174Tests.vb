@@ -198,20 +198,34 @@ Public Class Plugin174Tests
     End Sub
 
     <Fact>
-    Public Sub UserEditedInItsPageIsWrittenAndReadBack()
+    Public Sub UserAddedFromATemplateAndUserEditedInTheirPageAreWrittenAndReadBack()
         WithTracks()
-        Dim view As FDeviceView = Open(NewPlugin())
+        Dim plugin As CIT5Ph33Plugin = NewPlugin()
+        ' The program's templates are read from Template\Template.xml beside the data folder.
+        plugin.DataFolderPath = Path.Combine(m_Folder, "data") & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(plugin.DataFolderPath)
+        Dim templates As PluginDefine.Template.CTemplate = PluginDefine.Template.CTemplate.CreateInstance(Path.Combine(m_Folder, "Template", "Template.xml"))
+        templates.UserTemplateList.Add(New PluginDefine.Template.CUserSettingTemplate With {.TemplateName = "Staff"})
+        templates.Save()
+        Dim view As FDeviceView = Open(plugin)
         Dim userView As Form = ShowFunction(view, CIT5Ph33PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Assert.Equal({"FList", "FEdit"}, Answering(Sub() Find(Of Button)(userView, "btnAdd_AcsD").PerformClick(),
+                                                   Sub(dialog)
+                                                       If dialog.Name <> "FEdit" Then Return
+                                                       Find(Of TextBox)(dialog, "txtUserName").Text = "carol"
+                                                       Find(Of TextBox)(dialog, "txtPassword").Text = "carol-pass"
+                                                   End Sub))
         Dim list As ListView = Find(Of ListView)(userView, "lstUser")
+        Assert.Contains("carol", Column(list, 1))
         list.Items(Column(list, 1).ToList().IndexOf("bob")).Selected = True
         Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(userView, "btnEdit_AcsD").PerformClick(),
                                           Sub(dialog) Find(Of TextBox)(dialog, "txtPassword").Text = "bob-2026"))
-        Assert.Equal("bob-2026", view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Single(Function(u) u.AuthUserSetting.UserName = "bob").AuthUserSetting.Password)
         Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
 
         Dim reopened As FDeviceView = Open(NewPlugin())
-        Dim bob As CUserInfo = reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Single(Function(u) u.AuthUserSetting.UserName = "bob")
-        Assert.Equal("bob-2026", bob.AuthUserSetting.Password)
+        Dim users As List(Of CUserInfo) = reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).ToList()
+        Assert.Equal("bob-2026", users.Single(Function(u) u.AuthUserSetting.UserName = "bob").AuthUserSetting.Password)
+        Assert.Equal("carol-pass", users.Single(Function(u) u.AuthUserSetting.UserName = "carol").AuthUserSetting.Password)
     End Sub
 
     <Fact>

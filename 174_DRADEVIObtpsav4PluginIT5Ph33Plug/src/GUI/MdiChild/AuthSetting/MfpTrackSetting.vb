@@ -5,8 +5,8 @@ Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
 Namespace GUI.MdiChild.AuthSetting
     ''' <summary>
     ''' The account-track list of the authentication settings: one row per registered track
-    ''' (its password masked first where the device counts by password); Edit opens the track
-    ''' editor (173's), Delete marks the selected tracks deleted.
+    ''' (its password masked first where the device counts by password); Add and Edit open the
+    ''' track editor (173's), Delete marks the selected tracks deleted.
     ''' </summary>
     Public Class MfpTrackSetting
         Inherits AbstractMfpView
@@ -17,13 +17,14 @@ Namespace GUI.MdiChild.AuthSetting
         Friend lblTrackItemCount As New Label With {.Name = "lblTrackItemCount", .Left = 300, .Top = 6, .AutoSize = True}
         Friend WithEvents lstTrack As New ListView With {.Name = "lstTrack", .Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True, .HideSelection = False}
         Friend pnlButton As New Panel With {.Name = "pnlButton", .Dock = DockStyle.Bottom, .Height = 36}
-        Friend WithEvents btnEdit_AcsD As New Button With {.Name = "btnEdit_AcsD", .Left = 8, .Top = 6, .Width = 100}
-        Friend WithEvents btnDelete_Acs As New Button With {.Name = "btnDelete_Acs", .Left = 116, .Top = 6, .Width = 100}
+        Friend WithEvents btnAdd_AcsD As New Button With {.Name = "btnAdd_AcsD", .Left = 8, .Top = 6, .Width = 100}
+        Friend WithEvents btnEdit_AcsD As New Button With {.Name = "btnEdit_AcsD", .Left = 116, .Top = 6, .Width = 100}
+        Friend WithEvents btnDelete_Acs As New Button With {.Name = "btnDelete_Acs", .Left = 224, .Top = 6, .Width = 100}
 
         Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As DataObjectV67.CDevice, ByVal _ParameterInfo As CParameterInfo)
             MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)
             pnlTitle.Controls.AddRange(New Control() {lblTitle, lblTrackItemCount})
-            pnlButton.Controls.AddRange(New Control() {btnEdit_AcsD, btnDelete_Acs})
+            pnlButton.Controls.AddRange(New Control() {btnAdd_AcsD, btnEdit_AcsD, btnDelete_Acs})
             Me.Controls.AddRange(New Control() {lstTrack, pnlTitle, pnlButton})
             CFormUtility.SetControlStyle(Me, ToolTip1)
             DispListView()
@@ -64,6 +65,36 @@ Namespace GUI.MdiChild.AuthSetting
 
         Private Sub lstTrack_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles lstTrack.SelectedIndexChanged
             SetButtonsEnabled()
+        End Sub
+
+        ''' <summary>
+        ''' Adds a track made from a track template (the default one where the program applies it
+        ''' at once, else the one picked in the template list), edited in the track editor.
+        ''' </summary>
+        Private Sub btnAdd_AcsD_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAdd_AcsD.Click
+            Dim objTemplate As v2.Plugin.InterfaceDefine.Template.CTemplate = m_ParameterInfo.FDeviceView.GetTemplate()
+            Dim objNewTrack As DataObjectV67.Device.UserAuth.CTrackInfo = Nothing
+            If objTemplate.TrackTemplateAutoApply Then
+                objNewTrack = DataConvertV67.UnityToUnity.V20toV67.UserAuth.CTrack.ConvertItem(objTemplate.TrackTemplateList(objTemplate.TrackTemplateList.DefaultIndex).Template, Nothing)
+            Else
+                Using objList As New Setting.Authentication.Track.Template.FList(m_ParameterInfo, m_DeviceInfo, True)
+                    If objList.ShowDialog() = DialogResult.OK Then objNewTrack = DataConvertV67.UnityToUnity.V20toV67.UserAuth.CTrack.ConvertItem(objList.SelectedTemplate.Template, Nothing)
+                End Using
+            End If
+            If objNewTrack Is Nothing Then Return
+            objNewTrack.IsDisplayValue = False
+            Using objEdit As New Setting.Authentication.Track.FEdit(m_ParameterInfo, m_DeviceInfo, True)
+                objEdit.ListIndex = lstTrack.Items.Count
+                objEdit.EditTrackInfo = objNewTrack.Copy()
+                objEdit.OriginalTrackInfo = objNewTrack.Copy()
+                If objEdit.ShowDialog() = DialogResult.OK Then
+                    objEdit.EditTrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended
+                    objEdit.EditTrackInfo.IsDisplayValue = True
+                    TrackCollection.Add(objEdit.EditTrackInfo)
+                    DispListView()
+                    m_ParameterInfo.UpdateTree(m_DeviceInfo)
+                End If
+            End Using
         End Sub
 
         Private Sub btnEdit_AcsD_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnEdit_AcsD.Click, lstTrack.DoubleClick

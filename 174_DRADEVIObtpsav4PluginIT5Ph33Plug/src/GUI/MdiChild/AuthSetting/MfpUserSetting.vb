@@ -4,8 +4,8 @@ Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
 
 Namespace GUI.MdiChild.AuthSetting
     ''' <summary>
-    ''' The user list of the authentication settings: one row per registered user; Edit opens the
-    ''' user editor (173's), Delete marks the selected users deleted.
+    ''' The user list of the authentication settings: one row per registered user; Add and Edit open
+    ''' the user editor (173's), Delete marks the selected users deleted.
     ''' </summary>
     Public Class MfpUserSetting
         Inherits AbstractMfpView
@@ -16,13 +16,14 @@ Namespace GUI.MdiChild.AuthSetting
         Friend lblUserItemCount As New Label With {.Name = "lblUserItemCount", .Left = 300, .Top = 6, .AutoSize = True}
         Friend WithEvents lstUser As New ListView With {.Name = "lstUser", .Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True, .HideSelection = False}
         Friend pnlButton As New Panel With {.Name = "pnlButton", .Dock = DockStyle.Bottom, .Height = 36}
-        Friend WithEvents btnEdit_AcsD As New Button With {.Name = "btnEdit_AcsD", .Left = 8, .Top = 6, .Width = 100}
-        Friend WithEvents btnDelete_Acs As New Button With {.Name = "btnDelete_Acs", .Left = 116, .Top = 6, .Width = 100}
+        Friend WithEvents btnAdd_AcsD As New Button With {.Name = "btnAdd_AcsD", .Left = 8, .Top = 6, .Width = 100}
+        Friend WithEvents btnEdit_AcsD As New Button With {.Name = "btnEdit_AcsD", .Left = 116, .Top = 6, .Width = 100}
+        Friend WithEvents btnDelete_Acs As New Button With {.Name = "btnDelete_Acs", .Left = 224, .Top = 6, .Width = 100}
 
         Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As DataObjectV67.CDevice, ByVal _ParameterInfo As CParameterInfo)
             MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)
             pnlTitle.Controls.AddRange(New Control() {lblTitle, lblUserItemCount})
-            pnlButton.Controls.AddRange(New Control() {btnEdit_AcsD, btnDelete_Acs})
+            pnlButton.Controls.AddRange(New Control() {btnAdd_AcsD, btnEdit_AcsD, btnDelete_Acs})
             Me.Controls.AddRange(New Control() {lstUser, pnlTitle, pnlButton})
             CFormUtility.SetControlStyle(Me, ToolTip1)
             Utility.CUser.ResetListColumns(Utility.CUser.CreateListColumns(m_DeviceInfo.IsMonoMachine), lstUser)
@@ -62,6 +63,38 @@ Namespace GUI.MdiChild.AuthSetting
 
         Private Sub lstUser_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles lstUser.SelectedIndexChanged
             SetButtonsEnabled()
+        End Sub
+
+        ''' <summary>
+        ''' Adds a user made from a user template (the default one where the program applies it
+        ''' at once, else the one picked in the template list), edited in the user editor.
+        ''' </summary>
+        Private Sub btnAdd_AcsD_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAdd_AcsD.Click
+            Dim objTemplate As v2.Plugin.InterfaceDefine.Template.CTemplate = m_ParameterInfo.FDeviceView.GetTemplate()
+            Dim objNewUser As DataObjectV67.Device.UserAuth.CUserInfo = Nothing
+            If objTemplate.UserTemplateAutoApply Then
+                objNewUser = DataConvertV67.UnityToUnity.V20toV67.UserAuth.CUser.ConvertItem(objTemplate.UserTemplateList(objTemplate.UserTemplateList.DefaultIndex).Template, Nothing, CParameterInfo.GetAppOption())
+            Else
+                Using objList As New Setting.Authentication.User.Template.FList(m_ParameterInfo, m_DeviceInfo, True)
+                    If objList.ShowDialog() = DialogResult.OK Then objNewUser = DataConvertV67.UnityToUnity.V20toV67.UserAuth.CUser.ConvertItem(objList.SelectedTemplate.Template, Nothing, CParameterInfo.GetAppOption())
+                End Using
+            End If
+            If objNewUser Is Nothing Then Return
+            Utility.CUser.InitReferGroupList(objNewUser)
+            objNewUser.IsDisplayValue = False
+            Using objEdit As New Setting.Authentication.User.FEdit(m_ParameterInfo, m_DeviceInfo, True)
+                objEdit.ListIndex = lstUser.Items.Count
+                objEdit.TrackInfoCollection = m_DeviceInfo.DeviceData.Authentication.TrackCollection.Copy()
+                objEdit.EditUserInfo = objNewUser.Copy()
+                objEdit.OriginalUserInfo = objNewUser.Copy()
+                If objEdit.ShowDialog() = DialogResult.OK Then
+                    objEdit.EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended
+                    objEdit.EditUserInfo.IsDisplayValue = True
+                    UserCollection.Add(objEdit.EditUserInfo)
+                    DispListView()
+                    m_ParameterInfo.UpdateTree(m_DeviceInfo)
+                End If
+            End Using
         End Sub
 
         Private Sub btnEdit_AcsD_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnEdit_AcsD.Click, lstUser.DoubleClick

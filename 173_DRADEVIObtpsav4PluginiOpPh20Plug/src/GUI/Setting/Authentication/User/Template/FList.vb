@@ -1,5 +1,12 @@
+' Plug-in 174 compiles this file too, with IT5PH33PLUGIN defined: its device data are V6.7's (MfpData).
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.Template
+#If IT5PH33PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
+#Else
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+#End If
 
 Namespace GUI.Setting.Authentication.User.Template
     ''' <summary>
@@ -14,7 +21,7 @@ Namespace GUI.Setting.Authentication.User.Template
         Friend btnCancel_Acs As New Button With {.Name = "btnCancel_Acs", .Left = 276, .Top = 222, .Width = 88, .DialogResult = DialogResult.Cancel}
         Private myTemplates As CUserSettingTemplateCollection
 
-        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV34.CDevice, ByVal _VisibleCancelButton As Boolean)
+        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As MfpData.CDevice, ByVal _VisibleCancelButton As Boolean)
             Me.Name = "FList"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
             Me.ClientSize = New Drawing.Size(380, 260)
