@@ -14,9 +14,9 @@ Namespace GUI.Main.ChangeAuthMode
         Private pnlHeader_No As New Panel With {.Dock = DockStyle.Top, .Height = 40}
         Private lblProcess_No As New Label With {.Dock = DockStyle.Fill}
         Private pnlFooter_No As New Panel With {.Dock = DockStyle.Bottom, .Height = 40}
-        Private WithEvents btnBack_Acs As New Button With {.Name = "btnBack_Acs", .Width = 100, .Top = 8, .Left = 190}
-        Private WithEvents btnNext_Acs As New Button With {.Name = "btnNext_Acs", .Width = 100, .Top = 8, .Left = 300}
-        Private WithEvents btnCancel As New Button With {.Name = "btnCancel", .Width = 100, .Top = 8, .Left = 410}
+        Private WithEvents btnBack_Acs As New Button With {.Name = "btnBack_Acs", .Width = 100, .Top = 8, .Left = 270}
+        Private WithEvents btnNext_Acs As New Button With {.Name = "btnNext_Acs", .Width = 100, .Top = 8, .Left = 380}
+        Private WithEvents btnCancel As New Button With {.Name = "btnCancel", .Width = 100, .Top = 8, .Left = 490}
         Private pnlPage As New Panel With {.Dock = DockStyle.Fill}
 
         Private m_HelpFolderPath As String
@@ -28,7 +28,7 @@ Namespace GUI.Main.ChangeAuthMode
             m_HelpFolderPath = _HelpFolderPath
             Me.Name = "FWizardMain"
             Me.Text = CResource.GetResource("GUI.Main.ChangeAuthMode.FWizardMain", "", "") ' Change auth mode
-            Me.ClientSize = New Drawing.Size(520, 420)
+            Me.ClientSize = New Drawing.Size(600, 400)
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
             Me.MaximizeBox = False
             Me.MinimizeBox = False
