@@ -12,6 +12,8 @@ Public Class CEnumDefine
         Monochrome
         ''' <summary>Color</summary>
         Color
+        ''' <summary>Pdf</summary>
+        Pdf
     End Enum
 
     ''' <summary>

@@ -1,4 +1,8 @@
+#If GARTALIA Then
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
+#End If
 
 Namespace GUI.Common
     ''' <summary>

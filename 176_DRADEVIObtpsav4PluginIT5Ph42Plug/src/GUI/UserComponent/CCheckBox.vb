@@ -1,7 +1,11 @@
 Option Strict Off
 Option Explicit On 
 Imports System.Windows.Forms
+#If GARTALIA Then
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+#End If
 Namespace GUI.UserComponent
 	Public Class CCheckBox
 

@@ -1,9 +1,15 @@
 Option Strict Off
 Option Explicit On 
 Imports System.Windows.Forms
+#If GARTALIA Then
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Define.Objects.Defines.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Define.Objects.Defines.Parameter.CDefineItem
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Define.Objects.Defines.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Define.Objects.Defines.Parameter.CDefineItem
+#End If
 Namespace GUI.UserComponent
 	Public Class CTitle
 
@@ -24,6 +30,7 @@ Namespace GUI.UserComponent
 
     End Sub
 
+#If Not GARTALIA Then
         '
         ' Display necessary satus
         '
@@ -49,6 +56,7 @@ Namespace GUI.UserComponent
 
     End Sub
 
+#End If
     '
     ' Get Item Name
     '   remove color description text from main item

@@ -1,4 +1,4 @@
-Namespace GUI.MdiChild.AddressSetting
+Namespace GUI.Common
     ''' <summary>
     ''' The send-mode filter of an address list: one checked item per send mode of the list, and
     ''' whether entries of a send mode are shown.

@@ -340,7 +340,7 @@ Public Class MfpProgramKeySetting
                     objProgramKey = SelectedObject(0)
 
                     ' A key pending deletion cannot be edited.
-                    If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Del Then
+                    If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Deleted Then
                         SetEnabledEditButton(False)
                     Else
                         SetEnabledEditButton(bolEnableEdit)
@@ -362,7 +362,7 @@ Public Class MfpProgramKeySetting
                         'コピーボタン制御
                         SetEnabledCopyButton(False)
                         '貼り付けボタン制御
-                        If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Del Then
+                        If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Deleted Then
                             SetEnabledPasteButton(False)
                         Else
                             ' Paste needs a non-empty copy buffer and enough free rows from the
@@ -737,7 +737,7 @@ Public Class MfpProgramKeySetting
             ' The slot is empty on the device. The baseline is the edited key reset to defaults
             ' and flagged NonEx, so an edit that only restores defaults stays NonEx instead of
             ' becoming Add.
-            Case CEnumDefine.EEditFlag.NonEx
+            Case CEnumDefine.EEditFlag.NotRegistered
                 Dim objProgramKey As DataObjectV42.Device.Address.CProgramKey
 
                 '編集中のオブジェクトに合わせる
@@ -747,16 +747,16 @@ Public Class MfpProgramKeySetting
                 Utility.CProgramKey.SettingDefault(objProgramKey)
 
                 '状態をNonExにする
-                objProgramKey.EditFlag = CEnumDefine.EEditFlag.NonEx
+                objProgramKey.EditFlag = CEnumDefine.EEditFlag.NotRegistered
 
                 Return objProgramKey
 
-            Case CEnumDefine.EEditFlag.None
+            Case CEnumDefine.EEditFlag.Registered
                 Dim objProgramKey As DataObjectV42.Device.Address.CProgramKey
                 Select Case objEditProgramKey.EditFlag
                     ' A stored key that is pending deletion is compared against defaults with the
                     ' flag None, not against its old device settings.
-                    Case CEnumDefine.EEditFlag.Del
+                    Case CEnumDefine.EEditFlag.Deleted
                         '編集中のオブジェクトに合わせる
                         objProgramKey = objEditProgramKey.Copy
 
@@ -764,7 +764,7 @@ Public Class MfpProgramKeySetting
                         Utility.CProgramKey.SettingDefault(objProgramKey)
 
                         '状態をNoneに戻す
-                        objProgramKey.EditFlag = CEnumDefine.EEditFlag.None
+                        objProgramKey.EditFlag = CEnumDefine.EEditFlag.Registered
                         Return objProgramKey
                     Case Else
                         Return GetOriginalInfo(intIndex).Copy
@@ -865,12 +865,12 @@ Public Class MfpProgramKeySetting
                             .EditProgramKey.EditFlag = objEditFlag
                         Else
                             Select Case objEditFlag
-                                Case CEnumDefine.EEditFlag.None
+                                Case CEnumDefine.EEditFlag.Registered
                                     '修正
-                                    .EditProgramKey.EditFlag = CEnumDefine.EEditFlag.Modify
-                                Case CEnumDefine.EEditFlag.NonEx
+                                    .EditProgramKey.EditFlag = CEnumDefine.EEditFlag.Modified
+                                Case CEnumDefine.EEditFlag.NotRegistered
                                     '追加
-                                    .EditProgramKey.EditFlag = CEnumDefine.EEditFlag.Add
+                                    .EditProgramKey.EditFlag = CEnumDefine.EEditFlag.Appended
                             End Select
                         End If
 
@@ -966,10 +966,10 @@ Public Class MfpProgramKeySetting
                             objEditProgramKey.EditFlag = objEditFlag
                         Else
                             Select Case objEditFlag
-                                Case CEnumDefine.EEditFlag.None
-                                    objEditProgramKey.EditFlag = CEnumDefine.EEditFlag.Modify
-                                Case CEnumDefine.EEditFlag.NonEx
-                                    objEditProgramKey.EditFlag = CEnumDefine.EEditFlag.Add
+                                Case CEnumDefine.EEditFlag.Registered
+                                    objEditProgramKey.EditFlag = CEnumDefine.EEditFlag.Modified
+                                Case CEnumDefine.EEditFlag.NotRegistered
+                                    objEditProgramKey.EditFlag = CEnumDefine.EEditFlag.Appended
                             End Select
                         End If
 
@@ -1116,15 +1116,13 @@ Public Class MfpProgramKeySetting
                 '状態を設定
                 With objProgramKey
                     ' Modify and None keys exist on the device, so they become Del pending
-                    ' removal. Add, Del_NonEx and Del_Add were never stored on the device, so they
-                    ' become an empty slot (NonEx). NonEx and Del are left unchanged.
+                    ' removal. Add was never stored on the device, so it
+                    ' becomes an empty slot (NonEx). NonEx and Del are left unchanged.
                     Select Case .EditFlag
-                        Case CEnumDefine.EEditFlag.Modify, CEnumDefine.EEditFlag.None
-                            .EditFlag = CEnumDefine.EEditFlag.Del
-                        Case CEnumDefine.EEditFlag.Add
-                            .EditFlag = CEnumDefine.EEditFlag.NonEx
-                        Case CEnumDefine.EEditFlag.Del_NonEx, CEnumDefine.EEditFlag.Del_Add
-                            .EditFlag = CEnumDefine.EEditFlag.NonEx
+                        Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
+                            .EditFlag = CEnumDefine.EEditFlag.Deleted
+                        Case CEnumDefine.EEditFlag.Appended
+                            .EditFlag = CEnumDefine.EEditFlag.NotRegistered
                     End Select
 
                     ' Clearing the name and setting the send mode to "None" before applying
@@ -1253,14 +1251,14 @@ Public Class MfpProgramKeySetting
                 .Item(intIndex) = objProgramKeyCopyCollection.Item(intCnt).Copy
                 With .Item(intIndex)
                     ' A pasted key is always flagged Add, whatever this slot's earlier flag was.
-                    .EditFlag = CEnumDefine.EEditFlag.Add
+                    .EditFlag = CEnumDefine.EEditFlag.Appended
                     .KeyNo = strKeyNo
                     .SendConfiguration.AddressInfo.SmimeSetting.AddressNo = strKeyNo
                     '　貼り付けたデータが以下の試験ケースに該当した場合
                     ' Mode 選択 　：　FAX
                     ' 貼り付け先　：　ファクス設定でLine信号２が受信専用設定
                     ' 貼り付け元　：　ファクス設定でLine信号１と２がともに送受信設定
-                    If .WhatIsMySendMode = CEnumDefine.SendModeType.SendFax AndAlso _
+                    If .WhatIsMySendMode = CEnumDefine.SendModeType.Fax AndAlso _
                        Me.m_ParameterInfo.IsSupportFax2nd(Me.m_DeviceInfo, "") AndAlso _
                        Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.MultiLinesSetting.LineSetting.Line2Setting.Equals("ReceiveOnly") AndAlso _
                        .FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line2") Then

@@ -401,7 +401,7 @@ Namespace GUI.Setting.Address.ProgramKey
                                            objProgramKey.FaxConfiguration.IfaxMode.Capability)
 
                     ''--Group
-                Case CEnumDefine.SendModeType.Group
+                Case CEnumDefine.SendModeType.GroupAbbr
                     Me.ctlGroup.GUIToObject(objProgramKey.SendConfiguration.AddressInfo.GroupAbbrNo)
 
                     ''--Abbr
@@ -932,6 +932,66 @@ Namespace GUI.Setting.Address.ProgramKey
             Me.dispReffer()
         End Sub
 
+        ''' <summary>Every destination page fills the editor's page area; ChengePanelSetting shows one.</summary>
+        Private Sub InitPanel()
+            For Each objControl As Control In New Control() {Me.ctlNoSetting, Me.ctlFax, Me.ctlSmb, Me.ctlFtp, Me.ctlBox, Me.ctlEmail, _
+                                                             Me.ctlIfax, Me.ctlGroup, Me.ctlAbbr, Me.ctlIpAddFax, Me.ctlSipFax, Me.ctlWebDav}
+                SetPanelProperty(objControl)
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' Shows the key's destination in the page of its send mode, the counterpart of
+        ''' GUIToObject_AddressInfo.
+        ''' </summary>
+        Private Sub ObjectToGUI_AddressInfo()
+            Dim objProgramKey As DataObjectV42.Device.Address.CProgramKey = Me.myEditProgramKey
+            With objProgramKey.SendConfiguration.AddressInfo
+                Select Case objProgramKey.WhatIsMySendMode()
+                    Case CEnumDefine.SendModeType.Fax
+                        Me.ctlFax.ObjectToGUI(.FaxMode, objProgramKey.FaxConfiguration.FaxCommonMode)
+                    Case CEnumDefine.SendModeType.Smb
+                        Me.ctlSmb.ObjectToGUI(.SmbMode)
+                    Case CEnumDefine.SendModeType.Ftp
+                        Me.ctlFtp.ObjectToGUI(.FtpServerMode)
+                    Case CEnumDefine.SendModeType.Box
+                        Me.ctlBox.ObjectToGUI(.BoxMode)
+                    Case CEnumDefine.SendModeType.Email
+                        Me.ctlEmail.ObjectToGUI(.EmailMode, False, True, .SmimeSetting, objProgramKey.KeyNo, _
+                                                Me.myOriginalProgramKey.SendConfiguration.AddressInfo.SmimeSetting, Me.myDevDate)
+                    Case CEnumDefine.SendModeType.Ifax
+                        Me.ctlIfax.ObjectToGUI(.IfaxMode, objProgramKey.FaxConfiguration.IfaxMode.Capability)
+                    Case CEnumDefine.SendModeType.GroupAbbr
+                        Me.ctlGroup.ObjectToGUI(objProgramKey.SendConfiguration.AddressInfo, Me.myParameterInfo, Me.myDeviceInfo)
+                    Case CEnumDefine.SendModeType.Abbr
+                        Me.ctlAbbr.ObjectToGUI(objProgramKey.SendConfiguration.AddressInfo, Me.myParameterInfo, Me.myDeviceInfo, _
+                                               objProgramKey.WhatIsMySendGroup(), objProgramKey.WhatIsMyTargetModel())
+                    Case CEnumDefine.SendModeType.SipFax
+                        Me.ctlSipFax.ObjectToGUI(.SipFaxMode)
+                    Case CEnumDefine.SendModeType.IPAddressFax
+                        Me.ctlIpAddFax.ObjectToGUI(.IPAddressFaxMode)
+                    Case CEnumDefine.SendModeType.WebDav
+                        Me.ctlWebDav.ObjectToGUI(.WebDavMode)
+                End Select
+            End With
+        End Sub
+
+        ''' <summary>Shows the message of a failed check (its resource key) and returns to the page.</summary>
+        Private Sub SetFocusErrorControl(ByVal strErrorResource As String)
+            Me.myMessageBox.ShowErrorMsg(strErrorResource, "")
+            Me.txtName.Focus()
+        End Sub
+
+        ''' <summary>Shows who may refer to the key: a level or a group, with its number.</summary>
+        Private Sub dispReffer()
+            With Me.myEditProgramKey.ReferLicence
+                If .UseReferLicence = "Group" Then
+                    Me.lblReferPermissionType.Text = CResource.GetResource("ListColumn_Group", "", "") & " " & .ReferGroupNo
+                Else
+                    Me.lblReferPermissionType.Text = CResource.GetResource("ListColumn_Level", "", "") & " " & .ReferPossibleLevel
+                End If
+            End With
+        End Sub
 
     End Class
 

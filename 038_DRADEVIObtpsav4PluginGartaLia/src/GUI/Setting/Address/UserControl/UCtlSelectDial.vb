@@ -157,23 +157,19 @@ Namespace GUI.Setting.Address.UserControl
 			' Unregistered entries are never offered, whatever their send mode.
 			If objAbbr.IsEntry Then
 				Select Case objAbbr.WhatIsMySendMode
-					Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.File, _
-							DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.FTP, _
+					Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.FTP, _
 							DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.eMail, _
-							DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.InternetFax, _
-							DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.SMB, _
-							DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.INS, _
-							DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.InternetFax2, _
-							DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.LocalPrint
+							DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.Ifax, _
+							DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.SMB
 						Return True
-					Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.FaxIPAddress
+					Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.IPAddressFax
 						If Not myParameterInfo.IsSupportIPAddressFax(myDeviceInfo) Then
 							' Exit Function returns the default False, so entries of this type are
 							' hidden on devices without IP address fax support.
 							Exit Function
 						End If
 						Return True
-					Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.Sip
+					Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.SipFax
 						If Not myParameterInfo.IsSupportSipFax(myDeviceInfo) Then
 							Exit Function
 						End If

@@ -1,4 +1,8 @@
+#If GARTALIA Then
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
+#End If
 
 Namespace GUI.Setting.Address.UserControl
     ''' <summary>
@@ -19,7 +23,11 @@ Namespace GUI.Setting.Address.UserControl
         ''' <summary>The dialog serves the group list (True) or the program keys.</summary>
         Public Property IsGroupEdit() As Boolean
 
+#If GARTALIA Then
+        Public Sub New(ByVal _DeviceInfo As DataObjectV42.CDevice, ByVal _ReferTarget As String, ByVal _ReferValue As String, ByVal _ParameterInfo As CParameterInfo)
+#Else
         Public Sub New(ByVal _DeviceInfo As DataObjectV65.CDevice, ByVal _ReferTarget As String, ByVal _ReferValue As String, ByVal _ParameterInfo As CParameterInfo)
+#End If
             Me.Name = "FSelectReferMulti"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
             Me.ClientSize = New Drawing.Size(380, 116)

@@ -1,0 +1,69 @@
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
+
+Namespace GUI.Setting.Address.ProgramKey
+    ''' <summary>
+    ''' The send mode of a program key that is to be registered: one choice per mode the device
+    ''' supports. OK writes the mode and its send group into EditProgramKey and gives the derived
+    ''' scan settings their defaults.
+    ''' </summary>
+    Public Class FSelectMode
+        Inherits Form
+
+        Private Shared ReadOnly mySendModes() As String = {"Email", "Fax", "Ftp", "WebDav", "Smb", "IPAddressFax", "SipFax", "Ifax", "Box", "Abbr", "GroupAbbr"}
+
+        Friend ToolTip1 As New ToolTip
+        Friend grpSendMode As New FlowLayoutPanel With {.Name = "grpSendMode", .Dock = DockStyle.Fill, .FlowDirection = FlowDirection.TopDown, .Padding = New Padding(12)}
+        Friend pnlButtons_No As New Panel With {.Name = "pnlButtons_No", .Dock = DockStyle.Bottom, .Height = 40}
+        Friend WithEvents btnOK As New Button With {.Name = "btnOK", .Text = "OK", .Left = 100, .Top = 8, .Width = 88}
+        Friend btnCancel As New Button With {.Name = "btnCancel", .Text = "Cancel", .Left = 196, .Top = 8, .Width = 88, .DialogResult = DialogResult.Cancel}
+
+        Private myParameterInfo As CParameterInfo
+        Private myDeviceInfo As DataObjectV42.CDevice
+
+        Public Property EditProgramKey() As DataObjectV42.Device.Address.CProgramKey
+
+        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV42.CDevice)
+            myParameterInfo = _ParameterInfo
+            myDeviceInfo = _DeviceInfo
+            Me.Name = "FSelectMode"
+            Me.FormBorderStyle = FormBorderStyle.FixedDialog
+            Me.ClientSize = New Drawing.Size(300, 380)
+            pnlButtons_No.Controls.AddRange(New Control() {btnOK, btnCancel})
+            Me.Controls.AddRange(New Control() {grpSendMode, pnlButtons_No})
+            Me.AcceptButton = btnOK
+            Me.CancelButton = btnCancel
+            CFormUtility.SetControlStyle(Me, ToolTip1)
+        End Sub
+
+        ''' <summary>Fax, I-fax, SIP fax and IP address fax go in the fax group, the rest in scan.</summary>
+        Private Shared Function GetSendGroup(ByVal strSendMode As String) As String
+            Select Case strSendMode
+                Case "Fax", "Ifax", "SipFax", "IPAddressFax"
+                    Return "Fax"
+            End Select
+            Return "Scan"
+        End Function
+
+        Private Sub FSelectMode_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+            For Each strSendMode As String In mySendModes
+                If myParameterInfo.IsEnableSendMode(GetSendGroup(strSendMode), strSendMode, myDeviceInfo, EditProgramKey) Then
+                    grpSendMode.Controls.Add(New RadioButton With {.Name = "rdo" & strSendMode & "_Acs", .Tag = strSendMode, .AutoSize = True, _
+                                                                   .Text = myParameterInfo.GetSendModeNameProgramKey(strSendMode, True), _
+                                                                   .Checked = (grpSendMode.Controls.Count = 0)})
+                End If
+            Next
+        End Sub
+
+        Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
+            For Each rdoMode As RadioButton In grpSendMode.Controls
+                If rdoMode.Checked Then
+                    EditProgramKey.SendConfiguration.SendGroup = GetSendGroup(CStr(rdoMode.Tag))
+                    EditProgramKey.SendConfiguration.AddressInfo.SendMode = CStr(rdoMode.Tag)
+                    Utility.CProgramKey.SetDefaultValue_ScanFax(EditProgramKey)
+                    Me.DialogResult = DialogResult.OK
+                End If
+            Next
+        End Sub
+
+    End Class
+End Namespace

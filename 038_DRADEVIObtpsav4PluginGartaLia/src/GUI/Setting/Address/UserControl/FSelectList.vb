@@ -1,0 +1,60 @@
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
+
+Namespace GUI.Setting.Address.UserControl
+    ''' <summary>
+    ''' Picks one row of a list that a destination page hands in (speed dials, groups or boxes).
+    ''' SelectedID is the number shown in the row's second column.
+    ''' </summary>
+    Public Class FSelectList
+        Inherits Form
+
+        Public Enum DataType
+            SelectDial
+            SelectGroup
+            SelectBoxFromProgram
+        End Enum
+
+        Friend ToolTip1 As New ToolTip
+        Friend lstSelect As New ListView With {.Name = "lstSelect", .Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True, .MultiSelect = False, .HideSelection = False}
+        Friend pnlButtons_No As New Panel With {.Name = "pnlButtons_No", .Dock = DockStyle.Bottom, .Height = 40}
+        Friend WithEvents btnOK As New Button With {.Name = "btnOK", .Text = "OK", .Left = 300, .Top = 8, .Width = 88}
+        Friend btnCancel As New Button With {.Name = "btnCancel", .Text = "Cancel", .Left = 396, .Top = 8, .Width = 88, .DialogResult = DialogResult.Cancel}
+
+        Public Property SelectedID() As String = ""
+
+        Public Sub New(ByVal objOwner As Form, ByVal objParameterInfo As CParameterInfo, ByVal objDeviceInfo As DataObjectV42.CDevice, _
+                       ByVal objList As ListView, ByVal strTitleKey As String, ByVal enmType As DataType)
+            Me.Name = "FSelectList"
+            Me.Owner = objOwner
+            Me.Text = CResource.GetResource(strTitleKey, "", "")
+            Me.ClientSize = New Drawing.Size(500, 320)
+            pnlButtons_No.Controls.AddRange(New Control() {btnOK, btnCancel})
+            Me.Controls.AddRange(New Control() {lstSelect, pnlButtons_No})
+            Me.AcceptButton = btnOK
+            Me.CancelButton = btnCancel
+            For Each objColumn As ColumnHeader In objList.Columns
+                lstSelect.Columns.Add(objColumn.Text, objColumn.Width)
+            Next
+            For Each objItem As ListViewItem In objList.Items
+                lstSelect.Items.Add(CType(objItem.Clone(), ListViewItem))
+            Next
+            CFormUtility.SetControlStyle(Me, ToolTip1)
+        End Sub
+
+        Private Sub FSelectList_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+            For Each objItem As ListViewItem In lstSelect.Items
+                If objItem.SubItems.Count > 1 AndAlso objItem.SubItems(1).Text = SelectedID Then
+                    objItem.Selected = True
+                    objItem.EnsureVisible()
+                End If
+            Next
+        End Sub
+
+        Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
+            If lstSelect.SelectedItems.Count = 0 Then Return
+            SelectedID = lstSelect.SelectedItems(0).SubItems(1).Text
+            Me.DialogResult = DialogResult.OK
+        End Sub
+
+    End Class
+End Namespace

@@ -1,0 +1,33 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.GartaLia.Define.Objects.Address.CAbbr
+
+Namespace GUI.Setting.Address.UserControl
+    ''' <summary>
+    ''' A program key's fax destination: the number and, where the device sends on a second line,
+    ''' the line it goes out on.
+    ''' </summary>
+    Public Class UCtlFax
+        Inherits UCtlAddressFields
+
+        Friend txtPhoneNumber As PsaInputText = AddField("PhoneNumber", "Fax number:")
+        Friend chkLine2 As CheckBox = AddCheck("Line2", "Send on line 2")
+
+        Public Sub InitControl(ByVal objDefine As DefAbbr.CFaxMode, ByRef objLabelNecessary As Label, ByRef objToolTip As ToolTip, _
+                               ByVal blnFax2nd As Boolean, ByVal blnPrefixSuffix As Boolean)
+            InitField(txtPhoneNumber, objDefine.PhoneNumber, PsaInputText.ControlType.Char, objLabelNecessary, objToolTip)
+            chkLine2.Visible = blnFax2nd
+        End Sub
+
+        Public Sub ObjectToGUI(ByVal objFaxMode As CFaxMode, ByVal objFaxCommonMode As CFaxCommonMode)
+            txtPhoneNumber.Text = objFaxMode.PhoneNumber
+            chkLine2.Checked = chkLine2.Visible AndAlso objFaxCommonMode.CommLine.CommLine = "Line2"
+        End Sub
+
+        Public Sub GUIToObject(ByRef objFaxMode As CFaxMode, ByRef objFaxCommonMode As CFaxCommonMode)
+            objFaxMode.PhoneNumber = txtPhoneNumber.Text
+            objFaxCommonMode.CommLine.CommLine = If(chkLine2.Checked, "Line2", "Line1")
+        End Sub
+
+    End Class
+End Namespace

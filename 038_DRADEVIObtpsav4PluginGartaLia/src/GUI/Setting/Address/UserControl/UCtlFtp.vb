@@ -1,0 +1,57 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.GartaLia.Define.Objects.Address.CAbbr
+
+Namespace GUI.Setting.Address.UserControl
+    ''' <summary>
+    ''' A program key's FTP destination: server, folder, user, password, port and the anonymous,
+    ''' passive and proxy switches.
+    ''' </summary>
+    Public Class UCtlFtp
+        Inherits UCtlAddressFields
+
+        Friend txtAddress As PsaInputText = AddField("Address", "Host address:")
+        Friend txtFolder As PsaInputText = AddField("Folder", "File path:")
+        Friend txtUser As PsaInputText = AddField("User", "User ID:")
+        Friend txtPassword As PsaInputText = AddField("Password", "Password:", True)
+        Friend txtPortNo As PsaInputText = AddField("PortNo", "Port number:")
+        Friend chkAnonymous As CheckBox = AddCheck("Anonymous", "Anonymous")
+        Friend chkPassive As CheckBox = AddCheck("Passive", "PASV mode")
+        Friend chkProxy As CheckBox = AddCheck("Proxy", "Proxy")
+
+        Public Sub InitControl(ByVal objDefine As DefAbbr.CFtpServerMode, ByRef objLabelNecessary As Label, ByRef objToolTip As ToolTip)
+            InitField(txtAddress, objDefine.Address, PsaInputText.ControlType.Text, objLabelNecessary, objToolTip)
+            InitField(txtFolder, objDefine.Folder, PsaInputText.ControlType.Text, objLabelNecessary, objToolTip)
+            InitField(txtUser, objDefine.User, PsaInputText.ControlType.Text, objLabelNecessary, objToolTip)
+            InitField(txtPassword, objDefine.Password, PsaInputText.ControlType.Text, objLabelNecessary, objToolTip)
+            InitField(txtPortNo, objDefine.PortNo, PsaInputText.ControlType.Char, objLabelNecessary, objToolTip)
+        End Sub
+
+        Public Sub ObjectToGUI(ByVal objFtpServerMode As CFtpServerMode)
+            With objFtpServerMode
+                txtAddress.Text = .Address
+                txtFolder.Text = .Folder
+                txtUser.Text = .User
+                txtPassword.Text = .Password
+                txtPortNo.Text = .PortNo
+                chkAnonymous.Checked = .IsAnonymous
+                chkPassive.Checked = .IsPassive
+                chkProxy.Checked = .IsProxy
+            End With
+        End Sub
+
+        Public Sub GUIToObject(ByRef objFtpServerMode As CFtpServerMode)
+            With objFtpServerMode
+                .Address = txtAddress.Text
+                .Folder = txtFolder.Text
+                .User = txtUser.Text
+                .Password = txtPassword.Text
+                .PortNo = txtPortNo.Text
+                .IsAnonymous = chkAnonymous.Checked
+                .IsPassive = chkPassive.Checked
+                .IsProxy = chkProxy.Checked
+            End With
+        End Sub
+
+    End Class
+End Namespace

@@ -1,0 +1,29 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.GartaLia.Define.Objects.Address.CAbbr
+
+Namespace GUI.Setting.Address.UserControl
+    ''' <summary>A program key's IP address fax destination: host and port.</summary>
+    Public Class UCtlIPAddressFax
+        Inherits UCtlAddressFields
+
+        Friend txtHost As PsaInputText = AddField("Host", "Host address:")
+        Friend txtPortNo As PsaInputText = AddField("PortNo", "Port number:")
+
+        Public Sub InitControl(ByVal objDefine As DefAbbr.CServerMode, ByRef objLabelNecessary As Label, ByRef objToolTip As ToolTip)
+            InitField(txtHost, objDefine.Host, PsaInputText.ControlType.IPAddress, objLabelNecessary, objToolTip)
+            InitField(txtPortNo, objDefine.PortNo, PsaInputText.ControlType.Char, objLabelNecessary, objToolTip)
+        End Sub
+
+        Public Sub ObjectToGUI(ByVal objIPAddressFaxMode As CIPAddressFaxMode)
+            txtHost.Text = objIPAddressFaxMode.Host
+            txtPortNo.Text = objIPAddressFaxMode.PortNo
+        End Sub
+
+        Public Sub GUIToObject(ByRef objIPAddressFaxMode As CIPAddressFaxMode)
+            objIPAddressFaxMode.Host = txtHost.Text
+            objIPAddressFaxMode.PortNo = txtPortNo.Text
+        End Sub
+
+    End Class
+End Namespace

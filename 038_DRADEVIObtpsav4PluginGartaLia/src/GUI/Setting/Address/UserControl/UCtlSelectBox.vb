@@ -1,0 +1,40 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.GartaLia.Define.Objects.Address.CAbbr
+
+Namespace GUI.Setting.Address.UserControl
+    ''' <summary>
+    ''' A program key's box destination: a box given by its number (rdoSelectList_Acs, which makes
+    ''' the number necessary) or by its name.
+    ''' </summary>
+    Public Class UCtlSelectBox
+        Inherits UCtlAddressFields
+
+        Friend rdoSelectList_Acs As New RadioButton With {.Name = "rdoSelectList_Acs", .Text = "Box number", .Left = 8, .Top = 8, .Width = 150, .Checked = True}
+        Friend rdoBoxName_Acs As New RadioButton With {.Name = "rdoBoxName_Acs", .Text = "Box name", .Left = 8, .Top = 36, .Width = 150}
+        Friend txtBoxID As PsaInputText = AddField("BoxID", "")
+        Friend txtName As PsaInputText = AddField("Name", "")
+
+        Public Sub New()
+            Me.Controls.AddRange(New Control() {rdoSelectList_Acs, rdoBoxName_Acs})
+        End Sub
+
+        Public Sub InitControl(ByVal objDefine As DefAbbr.CBoxMode, ByRef objToolTip As ToolTip, ByVal enmType As FSelectList.DataType, _
+                               ByVal objSecurity As DataObjectV42.Device.AdminSetting.Permanent.CSecurity)
+            InitField(txtBoxID, objDefine.BoxID, PsaInputText.ControlType.Char, Nothing, objToolTip)
+        End Sub
+
+        Public Sub ObjectToGUI(ByVal objBoxMode As CBoxMode)
+            txtBoxID.Text = objBoxMode.BoxID
+            txtName.Text = objBoxMode.Name
+            rdoSelectList_Acs.Checked = (objBoxMode.BoxID <> "" OrElse objBoxMode.Name = "")
+            rdoBoxName_Acs.Checked = Not rdoSelectList_Acs.Checked
+        End Sub
+
+        Public Sub GUIToObject(ByRef objBoxMode As CBoxMode)
+            objBoxMode.BoxID = If(rdoSelectList_Acs.Checked, txtBoxID.Text, "")
+            objBoxMode.Name = If(rdoSelectList_Acs.Checked, "", txtName.Text)
+        End Sub
+
+    End Class
+End Namespace

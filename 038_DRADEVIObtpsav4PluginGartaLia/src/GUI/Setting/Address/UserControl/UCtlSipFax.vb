@@ -1,0 +1,25 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.GartaLia.Define.Objects.Address.CAbbr
+
+Namespace GUI.Setting.Address.UserControl
+    ''' <summary>A program key's SIP fax destination: its number.</summary>
+    Public Class UCtlSipFax
+        Inherits UCtlAddressFields
+
+        Friend txtPhoneNumber As PsaInputText = AddField("PhoneNumber", "SIP fax number:")
+
+        Public Sub InitControl(ByVal objDefine As DefAbbr.CFaxMode, ByRef objLabelNecessary As Label, ByRef objToolTip As ToolTip)
+            InitField(txtPhoneNumber, objDefine.PhoneNumber, PsaInputText.ControlType.Char, objLabelNecessary, objToolTip)
+        End Sub
+
+        Public Sub ObjectToGUI(ByVal objSipFaxMode As CSipFaxMode)
+            txtPhoneNumber.Text = objSipFaxMode.PhoneNumber
+        End Sub
+
+        Public Sub GUIToObject(ByRef objSipFaxMode As CSipFaxMode)
+            objSipFaxMode.PhoneNumber = txtPhoneNumber.Text
+        End Sub
+
+    End Class
+End Namespace

@@ -1,0 +1,37 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.GartaLia.Define.Objects.Address.CAbbr
+
+Namespace GUI.Setting.Address.UserControl
+    ''' <summary>A program key's SMB (PC) destination: host, folder, user and password.</summary>
+    Public Class UCtlSmb
+        Inherits UCtlAddressFields
+
+        Friend txtHost As PsaInputText = AddField("Host", "Host name:")
+        Friend txtFolder As PsaInputText = AddField("Folder", "File path:")
+        Friend txtUser As PsaInputText = AddField("User", "User ID:")
+        Friend txtPassword As PsaInputText = AddField("Password", "Password:", True)
+
+        Public Sub InitControl(ByVal objDefine As DefAbbr.CServerMode, ByRef objLabelNecessary As Label, ByRef objToolTip As ToolTip)
+            InitField(txtHost, objDefine.Host, PsaInputText.ControlType.Text, objLabelNecessary, objToolTip)
+            InitField(txtFolder, objDefine.Folder, PsaInputText.ControlType.Text, objLabelNecessary, objToolTip)
+            InitField(txtUser, objDefine.User, PsaInputText.ControlType.Text, objLabelNecessary, objToolTip)
+            InitField(txtPassword, objDefine.Password, PsaInputText.ControlType.Text, objLabelNecessary, objToolTip)
+        End Sub
+
+        Public Sub ObjectToGUI(ByVal objSmbMode As CSmbMode)
+            txtHost.Text = objSmbMode.Host
+            txtFolder.Text = objSmbMode.Folder
+            txtUser.Text = objSmbMode.User
+            txtPassword.Text = objSmbMode.Password
+        End Sub
+
+        Public Sub GUIToObject(ByRef objSmbMode As CSmbMode)
+            objSmbMode.Host = txtHost.Text
+            objSmbMode.Folder = txtFolder.Text
+            objSmbMode.User = txtUser.Text
+            objSmbMode.Password = txtPassword.Text
+        End Sub
+
+    End Class
+End Namespace

@@ -1,0 +1,47 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.GartaLia.Define.Objects.Address.CAbbr
+
+Namespace GUI.Setting.Address.UserControl
+    ''' <summary>A program key's WebDAV destination: folder, user, password, port, SSL and proxy.</summary>
+    Public Class UCtlWebDav
+        Inherits UCtlAddressFields
+
+        Friend txtFolder As PsaInputText = AddField("Folder", "Folder (URL):")
+        Friend txtUser As PsaInputText = AddField("User", "User ID:")
+        Friend txtPassword As PsaInputText = AddField("Password", "Password:", True)
+        Friend txtPortNo As PsaInputText = AddField("PortNo", "Port number:")
+        Friend chkSsl As CheckBox = AddCheck("Ssl", "SSL")
+        Friend chkProxy As CheckBox = AddCheck("Proxy", "Proxy")
+
+        Public Sub InitControl(ByVal objDefine As DefAbbr.CServerMode, ByRef objLabelNecessary As Label, ByRef objToolTip As ToolTip)
+            InitField(txtFolder, objDefine.Folder, PsaInputText.ControlType.Text, objLabelNecessary, objToolTip)
+            InitField(txtUser, objDefine.User, PsaInputText.ControlType.Text, objLabelNecessary, objToolTip)
+            InitField(txtPassword, objDefine.Password, PsaInputText.ControlType.Text, objLabelNecessary, objToolTip)
+            InitField(txtPortNo, objDefine.PortNo, PsaInputText.ControlType.Char, objLabelNecessary, objToolTip)
+        End Sub
+
+        Public Sub ObjectToGUI(ByVal objWebDavMode As CWebDavMode)
+            With objWebDavMode
+                txtFolder.Text = .Folder
+                txtUser.Text = .User
+                txtPassword.Text = .Password
+                txtPortNo.Text = .PortNo
+                chkSsl.Checked = .IsSsl
+                chkProxy.Checked = .IsProxy
+            End With
+        End Sub
+
+        Public Sub GUIToObject(ByRef objWebDavMode As CWebDavMode)
+            With objWebDavMode
+                .Folder = txtFolder.Text
+                .User = txtUser.Text
+                .Password = txtPassword.Text
+                .PortNo = txtPortNo.Text
+                .IsSsl = chkSsl.Checked
+                .IsProxy = chkProxy.Checked
+            End With
+        End Sub
+
+    End Class
+End Namespace
