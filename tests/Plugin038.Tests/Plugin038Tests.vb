@@ -287,7 +287,47 @@ Public Class Plugin038Tests
     End Sub
 
     <Fact>
-    Public Sub CertificateLoadedThroughTheSMimeButtonFillsTheEntrysSMimeDataAndAddress()
+    Public Sub ProgramKeyWithAnEMailDestinationAndItsSMimeCertificateIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim keyView As Form = ShowFunction(view, CGartaLiaTypes.FunctionTreeNodeType.AddressProgramType, "MfpProgramKeySetting")
+        ' The user clicks the first (free) key: its mouse-up turns the page's buttons on.
+        Dim keys As ListView = Find(Of ListView)(keyView, "lstProgramKey")
+        keys.Items(0).Selected = True
+        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(keys, {New MouseEventArgs(MouseButtons.Left, 1, 4, 4, 0)})
+        ' A free key: its send mode first (e-mail), then its editor, where the user names it, turns
+        ' its scan settings on, loads the certificate with the S/MIME button and presses OK (each
+        ' button in turn made the dialog's default one, which the answering presses).
+        Dim certificate As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "smime.cer")
+        Dim steps As New Queue(Of String)({"btnScanSetting_AcsD", "btnSMimeLoad_AcsD", "btnOK"})
+        Dim asked As List(Of String) = Answering(Sub() Find(Of Button)(keyView, "btnEdit_AcsD").PerformClick(),
+                                                 Sub(dialog)
+                                                     Select Case dialog.Name
+                                                         Case "FSelectMode"
+                                                             Find(Of RadioButton)(dialog, "rdoEmail_Acs").Checked = True
+                                                         Case "FSingleEdit"
+                                                             Find(Of GUI.UserComponent.PsaInputText)(dialog, "txtName").Text = "Lab mail"
+                                                             dialog.AcceptButton = Find(Of Button)(dialog, steps.Dequeue())
+                                                         Case "FScanSetting"
+                                                             Find(Of CheckBox)(dialog, "chkEnable_Acs").Checked = True
+                                                         Case Else
+                                                             TypeFileName(dialog, certificate)
+                                                     End Select
+                                                 End Sub)
+        Assert.Equal({"FSelectMode", "FSingleEdit", "FScanSetting", "FSingleEdit"}, asked.Take(4))
+        Assert.Equal("FSingleEdit", asked.Last())
+        Assert.Empty(steps)
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Dim key As CProgramKey = reopened.TargetDevice.DeviceData.Address.ProgramKeyCollection(0)
+        Assert.Equal("Lab mail", key.Name)
+        Assert.Equal("Email", key.SendConfiguration.AddressInfo.SendMode)
+        Assert.Equal("lab@example.com", key.SendConfiguration.AddressInfo.EmailMode.ToInfo)
+        Assert.Equal(File.ReadAllBytes(certificate), key.SendConfiguration.AddressInfo.SmimeSetting.CertData)
+    End Sub
+
+    <Fact>
+    Public Sub AFileThatIsNoCertificateIsRefusedByTheSMimeButton()
         ' The e-mail page of a program key, as the key's editor sets it up: no certificate yet.
         Dim page As New GUI.Setting.Address.UserControl.UCtlEmail
         Dim host As New Form With {.Name = "host"}
@@ -305,18 +345,6 @@ Public Class Plugin038Tests
         Dim asked As List(Of String) = Answering(Sub() Find(Of Button)(page, "btnSMimeLoad_AcsD").PerformClick(), Sub(dialog) TypeFileName(dialog, notACertificate))
         Assert.Equal(2, asked.Count)
         Assert.Equal("Unregistered", status.Text)
-
-        ' The certificate (E=lab@example.com): its data is the entry's, its address the destination's.
-        Dim certificate As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "smime.cer")
-        Answering(Sub() Find(Of Button)(page, "btnSMimeLoad_AcsD").PerformClick(), Sub(dialog) TypeFileName(dialog, certificate))
-        Assert.Equal("Registered", status.Text)
-        Dim mode As New DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter.CEmailMode
-        Dim smime As New DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter.CSMimeSetting
-        Dim exists As Boolean
-        page.GUIToObject(mode, smime, exists)
-        Assert.True(exists)
-        Assert.Equal("lab@example.com", mode.ToInfo)
-        Assert.Equal(File.ReadAllBytes(certificate), smime.CertData)
     End Sub
 
     <Fact>

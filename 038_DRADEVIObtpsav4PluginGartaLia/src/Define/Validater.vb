@@ -64,9 +64,12 @@ Namespace Define
             Return Execute(objTarget)
         End Function
 
-        ''' <summary>Checks every object of a list; True when all pass.</summary>
-        Public Shared Function Executes(ByVal objTargets As IEnumerable) As Boolean
-            For Each objTarget As Object In objTargets
+        ''' <summary>Checks every object of a list, or one object (a page name); True when all pass.</summary>
+        Public Shared Function Executes(ByVal objTargets As Object) As Boolean
+            If Not TypeOf objTargets Is IEnumerable Then
+                Return Execute(objTargets)
+            End If
+            For Each objTarget As Object In CType(objTargets, IEnumerable)
                 If Not Execute(objTarget) Then
                     Return False
                 End If

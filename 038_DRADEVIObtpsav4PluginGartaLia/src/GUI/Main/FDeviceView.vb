@@ -207,7 +207,8 @@ Namespace GUI.Main
                      CGartaLiaTypes.FunctionTreeNodeType.AuthUserType, _
                      CGartaLiaTypes.FunctionTreeNodeType.AddressRootType, _
                      CGartaLiaTypes.FunctionTreeNodeType.AddressSpeedDialType, _
-                     CGartaLiaTypes.FunctionTreeNodeType.AddressGroupType
+                     CGartaLiaTypes.FunctionTreeNodeType.AddressGroupType, _
+                     CGartaLiaTypes.FunctionTreeNodeType.AddressProgramType
                     Return True
             End Select
             Return False
@@ -229,6 +230,8 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpAbbrSetting(info, device, m_ParameterInfo)
                 Case CGartaLiaTypes.FunctionTreeNodeType.AddressGroupType
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
+                Case CGartaLiaTypes.FunctionTreeNodeType.AddressProgramType
+                    Return New MdiChild.AddressSetting.MfpProgramKeySetting(info, device, m_ParameterInfo)
             End Select
             Return Nothing
         End Function

@@ -13,7 +13,7 @@ Namespace GUI.Setting.Address.UserControl
         Friend rdoSelectList_Acs As New RadioButton With {.Name = "rdoSelectList_Acs", .Text = "Box number", .Left = 8, .Top = 8, .Width = 150, .Checked = True}
         Friend rdoBoxName_Acs As New RadioButton With {.Name = "rdoBoxName_Acs", .Text = "Box name", .Left = 8, .Top = 36, .Width = 150}
         Friend txtBoxID As PsaInputText = AddField("BoxID", "")
-        Friend txtName As PsaInputText = AddField("Name", "")
+        Friend txtBoxName As PsaInputText = AddField("BoxName", "")
 
         Public Sub New()
             Me.Controls.AddRange(New Control() {rdoSelectList_Acs, rdoBoxName_Acs})
@@ -26,14 +26,14 @@ Namespace GUI.Setting.Address.UserControl
 
         Public Sub ObjectToGUI(ByVal objBoxMode As CBoxMode)
             txtBoxID.Text = objBoxMode.BoxID
-            txtName.Text = objBoxMode.Name
+            txtBoxName.Text = objBoxMode.Name
             rdoSelectList_Acs.Checked = (objBoxMode.BoxID <> "" OrElse objBoxMode.Name = "")
             rdoBoxName_Acs.Checked = Not rdoSelectList_Acs.Checked
         End Sub
 
         Public Sub GUIToObject(ByRef objBoxMode As CBoxMode)
             objBoxMode.BoxID = If(rdoSelectList_Acs.Checked, txtBoxID.Text, "")
-            objBoxMode.Name = If(rdoSelectList_Acs.Checked, "", txtName.Text)
+            objBoxMode.Name = If(rdoSelectList_Acs.Checked, "", txtBoxName.Text)
         End Sub
 
     End Class
