@@ -986,9 +986,9 @@ Namespace GUI.Setting.Address.ProgramKey
         Private Sub dispReffer()
             With Me.myEditProgramKey.ReferLicence
                 If .UseReferLicence = "Group" Then
-                    Me.lblReferPermissionType.Text = CResource.GetResource("ListColumn_Group", "", "") & " " & .ReferGroupNo
+                    Me.lblReferPermissionType.Text = CResource.GetResource("Referlicence_Name_Group", "", "") & " " & .ReferGroupNo
                 Else
-                    Me.lblReferPermissionType.Text = CResource.GetResource("ListColumn_Level", "", "") & " " & .ReferPossibleLevel
+                    Me.lblReferPermissionType.Text = CResource.GetResource("Referlicence_Name_Level", "", "") & " " & .ReferPossibleLevel
                 End If
             End With
         End Sub

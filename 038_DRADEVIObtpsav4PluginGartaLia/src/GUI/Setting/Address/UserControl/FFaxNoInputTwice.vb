@@ -31,6 +31,7 @@ Namespace GUI.Setting.Address.UserControl
 
         Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
             If txtFaxNo.Text <> myFaxNo Then
+                ' The two fax numbers differ.
                 myMessageBox.ShowErrorMsg("Error_FaxNoInputTwice", "")
                 Return
             End If
