@@ -304,11 +304,11 @@ Public Class DeviceState
     ''' changed entry by entry).
     ''' </summary>
     Private Shared Sub SetFields(ByVal kept As XmlElement, ByVal sent As List(Of XmlElement), Optional ByVal level As Integer = 0)
-        Dim key As String = "*[local-name()='" & kept.GetAttribute("Key") & "']"
+        Dim key As String = kept.GetAttribute("Key")
         If kept.HasAttribute("Key") Then
             ' A list that the data file keys (Key="Week"): an entry sent changes the kept entry of
             ' its key or is added, the other entries stay (a Set sends the changed entries only).
-            For Each entry As XmlElement In sent.Where(Function(f) f.SelectSingleNode(key) IsNot Nothing)
+            For Each entry As XmlElement In sent.Where(Function(f) f.SelectSingleNode("*[local-name()='" & key & "']") IsNot Nothing)
                 Dim old As XmlElement = kept.ChildNodes.OfType(Of XmlElement)().FirstOrDefault(Function(k) k.LocalName = entry.LocalName AndAlso TextOf(k, key) = TextOf(entry, key))
                 If old Is Nothing Then kept.AppendChild(entry) Else SetFields(old, entry.ChildNodes.OfType(Of XmlElement)().ToList(), level + 1)
             Next
