@@ -1,8 +1,12 @@
-' Plug-in 171 compiles this file too, with ICARUSPH10PLUGIN defined: its SdkLib is V6.5.
+' Plug-ins 171 and 174 compile this file too, with ICARUSPH10PLUGIN or IT5PH33PLUGIN defined: their SdkLibs are V6.5 and V6.7.
 #If ICARUSPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
 Imports DRADEVIO.bt.psa.v4.SdkLibV65.ComSequence
 Imports SdkLib = DRADEVIO.bt.psa.v4.SdkLibV65
+#ElseIf IT5PH33PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
+Imports DRADEVIO.bt.psa.v4.SdkLibV67.ComSequence
+Imports SdkLib = DRADEVIO.bt.psa.v4.SdkLibV67
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Library
 Imports DRADEVIO.bt.psa.v4.SdkLibV62.ComSequence
@@ -22,9 +26,9 @@ Namespace GUI.Main.ChangeAuthMode
         Private pnlHeader_No As New Panel With {.Dock = DockStyle.Top, .Height = 40}
         Private lblProcess_No As New Label With {.Dock = DockStyle.Fill}
         Private pnlFooter_No As New Panel With {.Dock = DockStyle.Bottom, .Height = 40}
-        Private WithEvents btnBack_Acs As New Button With {.Width = 100, .Top = 8, .Left = 190}
-        Private WithEvents btnNext_Acs As New Button With {.Width = 100, .Top = 8, .Left = 300}
-        Private WithEvents btnCancel As New Button With {.Width = 100, .Top = 8, .Left = 410}
+        Private WithEvents btnBack_Acs As New Button With {.Name = "btnBack_Acs", .Width = 100, .Top = 8, .Left = 270}
+        Private WithEvents btnNext_Acs As New Button With {.Name = "btnNext_Acs", .Width = 100, .Top = 8, .Left = 380}
+        Private WithEvents btnCancel As New Button With {.Name = "btnCancel", .Width = 100, .Top = 8, .Left = 490}
         Private pnlPage As New Panel With {.Dock = DockStyle.Fill}
 
         Private m_HelpFolderPath As String
@@ -36,7 +40,7 @@ Namespace GUI.Main.ChangeAuthMode
             m_HelpFolderPath = _HelpFolderPath
             Me.Name = "FWizardMain"
             Me.Text = CResource.GetResource("GUI.Main.ChangeAuthMode.FWizardMain", "", "") ' Change auth mode
-            Me.ClientSize = New Drawing.Size(520, 420)
+            Me.ClientSize = New Drawing.Size(600, 420)
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
             Me.MaximizeBox = False
             Me.MinimizeBox = False
