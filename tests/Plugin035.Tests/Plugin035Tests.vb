@@ -249,6 +249,31 @@ Public Class Plugin035Tests
     End Sub
 
     <Fact>
+    Public Sub AuthSettingsOfABackupFileAreRestoredToTheDeviceThroughTheWizard()
+        Dim plugin As CDenebRENNEVOPh10Plugin = NewPlugin()
+        Dim view As FDeviceView = Open(plugin)
+        Dim backup As String = Path.Combine(Path.GetTempPath(), "Plugin035Tests" & Guid.NewGuid().ToString("N") & ".bin")
+        m_Files.Add(backup)
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, backup, "backup-key"))
+
+        ' File > Restore auth settings: the file, its key, then the wizard's confirm and result pages.
+        ' The restore turns the device's auth off, deletes its users and tracks, then writes those of the file.
+        Dim results As New List(Of String)
+        Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_6"),
+                                                 Sub(dialog)
+                                                     TypeFileName(dialog, backup)
+                                                     If dialog.Name = "FInputCryptoKey" Then Find(Of TextBox)(dialog, "txtPassword").Text = "backup-key"
+                                                     results.AddRange(dialog.Controls.Find("lblResult_No", True).Select(Function(c) c.Text))
+                                                 End Sub)
+        Assert.Equal({"FInputCryptoKey", "AuthRestoreWizard", "AuthRestoreWizard"}, asked.Skip(asked.IndexOf("FInputCryptoKey")))
+        Assert.NotEqual(Library.CResource.GetResource("Message_WriteError", "", ""), Assert.Single(results))
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"alice", "bob"}, UserNames(reopened))
+        Assert.Equal({"Office", "Lab"}, reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Select(Function(t) t.TrackSetting.TrackName))
+    End Sub
+
+    <Fact>
     Public Sub SpeedDialsOfAnOldDeviceAreAddedToTheFreeNumbersAndWritten()
         ' The old device (stubs/OldDeviceImport): a PI3502 at 127.0.0.1 whose export holds two entries.
         Dim oldDevices As String = Path.Combine(m_Folder, "old")

@@ -21,6 +21,7 @@ Namespace GUI.Main
         Friend mnuFileImport As New ToolStripMenuItem
         Friend WithEvents mnuFileImportFromFile As New ToolStripMenuItem
         Friend WithEvents mnuFileImportFromOldDeviceFile As New ToolStripMenuItem
+        Friend WithEvents mnuAuthRestore As New ToolStripMenuItem
         Friend mnuEdit As New ToolStripMenuItem
         Friend WithEvents mnuEditAdd As New ToolStripMenuItem
         Friend WithEvents mnuEditModify As New ToolStripMenuItem
@@ -67,6 +68,7 @@ Namespace GUI.Main
             AddMenu(mnuFile, mnuFileImport, "GUI.Main.FDeviceView.MenuItem_0_3")                      ' Import
             AddMenu(mnuFileImport, mnuFileImportFromFile, "GUI.Main.FDeviceView.MenuItem_0_3_0")       ' From a file
             AddMenu(mnuFileImport, mnuFileImportFromOldDeviceFile, "GUI.Main.FDeviceView.MenuItem_0_3_3") ' From an old device
+            AddMenu(mnuFile, mnuAuthRestore, "GUI.Main.FDeviceView.MenuItem_0_6")                     ' Restore auth settings
             mnuFile.DropDownItems.Add(New ToolStripSeparator)
             AddMenu(mnuFile, mnuFileClose, "GUI.Main.FDeviceView.MenuItem_0_10")                      ' Close
             AddMenu(Nothing, mnuEdit, "GUI.Main.FDeviceView.MenuItem_1")                              ' Edit
@@ -327,6 +329,29 @@ Namespace GUI.Main
             End If
             If view IsNot Nothing Then CObj(view).DispListView()
             m_ParameterInfo.UpdateTree(device)
+        End Sub
+
+        ''' <summary>
+        ''' Restores the auth settings of a backup file of this device (*.bin with its crypto key, checked
+        ''' against the device by CFileImport) to the device through the auth restore wizard, and shows
+        ''' what the device holds after it.
+        ''' </summary>
+        Private Sub RestoreAuthSetting(ByVal sender As Object, ByVal e As EventArgs) Handles mnuAuthRestore.Click
+            Dim import As New FileIO.CFileImport(Me)
+            Dim device As DataObjectV71.CDevice = Nothing
+            If Not import.ExecuteImportAuthSetting(device, Me.TargetDevice, Me.TargetDeviceManagementInfo, m_Plugin.HelpFolderPath, False) Then
+                If Not import.UserCancel Then
+                    Dim msg As New CMessageBox(m_Plugin.MessageBoxTitle)
+                    msg.ShowErrorMsg("Message_FailedFileUnmatchPassword", "")
+                End If
+                Return
+            End If
+            Dim isVendorKM As Boolean = Me.TargetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.SystemPermanentSetting.KeyMode = "VendorKM"
+            Dim control As New AuthRestore.AuthRestoreControl(Me.TargetDeviceManagementInfo, device, Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath, import.bDeviceConflict, import.CanUseAuthDevice, False, isVendorKM, False)
+            If Not control.Execute() Then Return
+            Me.TargetDeviceManagementInfo = control.ResultManagementInfo
+            Me.TargetDevice = control.ResultDevice
+            BuildFunctionTree()
         End Sub
 
         Private Sub EditMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditAdd.Click, mnuEditModify.Click, mnuEditRemove.Click, mnuEditCopy.Click, mnuEditPaste.Click, mnuListColumnSetting.Click

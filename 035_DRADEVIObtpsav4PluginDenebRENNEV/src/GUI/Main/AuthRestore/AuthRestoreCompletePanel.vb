@@ -77,12 +77,8 @@ Public Class AuthRestoreCompletePanel
             '-----  11/01/27 GUIログ ADD START  -----
             Select Case m_AuthRestoreSetting.LastErrorInfo
 
-                ' These login and password errors hide the log button.
-                Case CSdkSequence.ESDKLIBERROR.ERROR_sdk_LoginIdAll, _
-                     CSdkSequence.ESDKLIBERROR.ERROR_sdk_LoginIdRegupAll, _
-                     CSdkSequence.ESDKLIBERROR.ERROR_sdk_LoginId, _
-                     CSdkSequence.ESDKLIBERROR.ERROR_sdk_LoginName, _
-                     CSdkSequence.ESDKLIBERROR.ERROR_sdk_PasswordAll
+                ' A login error (ID, name or password refused) hides the log button.
+                Case CSdkSequence.ESDKLIBERROR.LOGIN
 
                     btnLog_Acs.Visible = False
                 Case Else

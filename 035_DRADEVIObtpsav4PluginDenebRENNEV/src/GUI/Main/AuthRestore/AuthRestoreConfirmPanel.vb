@@ -84,7 +84,7 @@ Namespace GUI.Main.AuthRestore
         Public Event OnNextEvent As IWizardPanel.OnNextEventEventHandler Implements IWizardPanel.OnNextEvent
 
         ''' <summary>
-        ''' True only for UserAuth_LDAP and UserAuth_User. UserAuth_AdminUser and any mode not
+        ''' True only for UserAuth and UserAuthAndTrack. MiddleServer and any mode not
         ''' listed return False, so new enum values are excluded until added here.
         ''' </summary>
         Public Function DoUserSetting(ByVal objAuthSetting As DataObjectV71.Device.UserAuth.CAuthSetting) As Boolean
@@ -95,11 +95,11 @@ Namespace GUI.Main.AuthRestore
                     Return False
                 Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return False
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth_LDAP
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     Return True
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth_User
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth_AdminUser
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
                     Return False
                 Case Else
                     Return False
@@ -107,8 +107,8 @@ Namespace GUI.Main.AuthRestore
         End Function
 
         ''' <summary>
-        ''' True for TrackAccount, TrackPasswordOnly and UserAuth_User. UserAuth_User is therefore
-        ''' the only mode for which both this and DoUserSetting return True. LDAP gets user data but
+        ''' True for TrackAccount, TrackPasswordOnly and UserAuthAndTrack. UserAuthAndTrack is therefore
+        ''' the only mode for which both this and DoUserSetting return True. UserAuth gets user data but
         ''' no track data.
         ''' </summary>
         Public Function DoTrackSetting(ByVal objAuthSetting As DataObjectV71.Device.UserAuth.CAuthSetting) As Boolean
@@ -119,16 +119,38 @@ Namespace GUI.Main.AuthRestore
                     Return True
                 Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return True
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth_LDAP
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     Return False
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth_User
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth_AdminUser
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
                     Return False
                 Case Else
                     Return False
             End Select
         End Function
+
+        ''' <summary>
+        ''' Lists what is restored: the auth mode, and the number of users and tracks when the mode
+        ''' holds them.
+        ''' </summary>
+        Private Sub setListView()
+            Dim objAuthentication As DataObjectV71.Device.CAuthentication = m_AuthRestoreSetting.Device.DeviceData.Authentication
+            Dim intMax, intEntry, intEmpty, intError As Integer
+
+            lstRestoreData.Columns.Add("", 220)
+            lstRestoreData.Columns.Add("", 320)
+            lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("ListColumn_AuthModeSetting", "", ""), GetAuthModeDisplayExpression_MideVan(objAuthentication.AuthSetting)}))
+            If IsAuthSettingNone(objAuthentication.AuthSetting) Then Return
+            If DoUserSetting(objAuthentication.AuthSetting) Then
+                Utility.CUser.DataCount(objAuthentication, intMax, intEntry, intEmpty, intError)
+                lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("GUI.Main.AuthRestore.UserCount", "", ""), intEntry.ToString()}))
+            End If
+            If DoTrackSetting(objAuthentication.AuthSetting) Then
+                Utility.CTrack.DataCount(objAuthentication, intMax, intEntry, intEmpty, intError)
+                lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("GUI.Main.AuthRestore.TrackCount", "", ""), intEntry.ToString()}))
+            End If
+        End Sub
 
         Private Function IsAuthSettingNone(ByVal objAuthSetting As DataObjectV71.Device.UserAuth.CAuthSetting) As Boolean
             ' Compares enum names as text, which matches the same cases as comparing the values
@@ -172,8 +194,8 @@ Namespace GUI.Main.AuthRestore
         End Function
 
         ''' <summary>
-        ''' Several detailed modes share one label. LDAP, printer and external modes without track
-        ''' show as user auth, and their WithTrack or AndTrack forms show as user auth with track.
+        ''' Several detailed modes share one label. Device, server and external-server modes without track
+        ''' show as user auth, and their AndTrack forms (and TrackAndServer) show as user auth with track.
         ''' </summary>
         Private Function GetAuthModeDisplayExpression_MideVan(ByVal objAuthSetting As DataObjectV71.Device.UserAuth.CAuthSetting) As String
 
@@ -185,23 +207,23 @@ Namespace GUI.Main.AuthRestore
                 Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                     Return CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
                 '2016/05/20 DEBUG_4.Xスタンダードからの読み返し↓
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth_LDAP, _
-                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.PrinterAuth, _
-                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.External_Builtin, _
-                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.External_External
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth, _
+                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer, _
+                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer, _
+                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server
                     '2016/05/20 DEBUG_4.Xスタンダードからの読み返し↑
                     Return CResource.GetResource("AuthModeSimple_UserAuth", "", "")
                 '2016/05/20 DEBUG_4.Xスタンダードからの読み返し↓
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth_User, _
-                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.PrinterAuthAndTrack, _
-                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.External_BuiltinWithTrack, _
-                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.External_ExternalWithTrack
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, _
+                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer, _
+                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer, _
+                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                     '2016/05/20 DEBUG_4.Xスタンダードからの読み返し↑
                     Return CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
                 ' スタンダードの場合、ラベル「管理者ユーザーによる強制認証」は追加しない
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.AdminUserAuth
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                     ' Returns an empty string rather than a label, so callers get no text for
-                    ' admin forced authentication.
+                    ' the middle-server mode.
                     Return ""
                 Case Else
                     Return ""

@@ -17,7 +17,7 @@ Namespace GUI.Main.AuthRestore
                     Return Library.CResource.GetResource("AuthModeSimple_UserAuth")
                 Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrack")
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndExtServer
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
                     ' This mode gives the same empty text as an unknown mode.
                     Return ""
                 Case Else
@@ -42,7 +42,7 @@ Namespace GUI.Main.AuthRestore
                     Return Library.CResource.GetResource("AuthModeSimple_UserAuth")
                 Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                     Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrack")
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DeviceAndExtServer
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                     Return Library.CResource.GetResource("AuthModeSimple_DeviceAndExtServer")
                 Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                     Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrackAndExtServer")
@@ -54,7 +54,7 @@ Namespace GUI.Main.AuthRestore
                     Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndServer")
                 Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                     Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrackAndServer")
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                     ' This mode gives the same empty text as an unknown mode.
                     Return ""
                 Case Else
