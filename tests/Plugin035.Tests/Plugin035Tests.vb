@@ -274,6 +274,37 @@ Public Class Plugin035Tests
     End Sub
 
     <Fact>
+    Public Sub ChangeAuthModeWizardWritesTheChosenModeFromTheProgramsAuthTemplates()
+        ' The program's auth templates (Systemdata\Template\Template.xml beside the data folder): the
+        ' first builds user authentication, the second user authentication with account tracks.
+        Dim plugin As CDenebRENNEVOPh10Plugin = NewPlugin()
+        plugin.DataFolderPath = Path.Combine(m_Folder, "Data") & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(plugin.DataFolderPath)
+        Dim templates As PluginDefine.Template.CTemplate = PluginDefine.Template.CTemplate.CreateInstance(Path.Combine(m_Folder, "Template", "Template.xml"))
+        For Each trackType As String In {"None", "OnWithUserAuthentication"}
+            Dim template As New PluginDefine.Template.CAuthSettingTemplate
+            template.Template.AuthMode.AuthType = "Device"
+            template.Template.TrackMode.TrackType = trackType
+            templates.AuthSettingTemplateList.Add(template)
+        Next
+        templates.Save()
+        Dim view As FDeviceView = Open(plugin)
+        Assert.Equal(CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, view.TargetDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
+
+        ' File > Change auth mode: the mode page, where user authentication alone is chosen, then the write-start page.
+        Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_7"),
+                                                 Sub(dialog)
+                                                     For Each list As ListView In dialog.Controls.Find("lstAuthTemplate", True)
+                                                         Assert.Single(list.Items.Cast(Of ListViewItem), Function(i) CAuthSetting.EAuthModeSimple_MideVan.UserAuth.Equals(i.Tag)).Selected = True
+                                                     Next
+                                                 End Sub)
+        Assert.Equal({"FWizardMain", "FWizardMain"}, asked)
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal(CAuthSetting.EAuthModeSimple_MideVan.UserAuth, reopened.TargetDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
+    End Sub
+
+    <Fact>
     Public Sub SpeedDialsOfAnOldDeviceAreAddedToTheFreeNumbersAndWritten()
         ' The old device (stubs/OldDeviceImport): a PI3502 at 127.0.0.1 whose export holds two entries.
         Dim oldDevices As String = Path.Combine(m_Folder, "old")

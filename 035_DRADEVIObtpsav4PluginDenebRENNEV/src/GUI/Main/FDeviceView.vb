@@ -22,6 +22,7 @@ Namespace GUI.Main
         Friend WithEvents mnuFileImportFromFile As New ToolStripMenuItem
         Friend WithEvents mnuFileImportFromOldDeviceFile As New ToolStripMenuItem
         Friend WithEvents mnuAuthRestore As New ToolStripMenuItem
+        Friend WithEvents mnuAuthModeChange As New ToolStripMenuItem
         Friend mnuEdit As New ToolStripMenuItem
         Friend WithEvents mnuEditAdd As New ToolStripMenuItem
         Friend WithEvents mnuEditModify As New ToolStripMenuItem
@@ -69,6 +70,7 @@ Namespace GUI.Main
             AddMenu(mnuFileImport, mnuFileImportFromFile, "GUI.Main.FDeviceView.MenuItem_0_3_0")       ' From a file
             AddMenu(mnuFileImport, mnuFileImportFromOldDeviceFile, "GUI.Main.FDeviceView.MenuItem_0_3_3") ' From an old device
             AddMenu(mnuFile, mnuAuthRestore, "GUI.Main.FDeviceView.MenuItem_0_6")                     ' Restore auth settings
+            AddMenu(mnuFile, mnuAuthModeChange, "GUI.Main.FDeviceView.MenuItem_0_7")                  ' Change auth mode
             mnuFile.DropDownItems.Add(New ToolStripSeparator)
             AddMenu(mnuFile, mnuFileClose, "GUI.Main.FDeviceView.MenuItem_0_10")                      ' Close
             AddMenu(Nothing, mnuEdit, "GUI.Main.FDeviceView.MenuItem_1")                              ' Edit
@@ -352,6 +354,18 @@ Namespace GUI.Main
             Me.TargetDeviceManagementInfo = control.ResultManagementInfo
             Me.TargetDevice = control.ResultDevice
             BuildFunctionTree()
+        End Sub
+
+        ''' <summary>
+        ''' Changes the device's auth mode through the change-auth-mode wizard, which builds the new
+        ''' auth settings from the program's auth templates and writes them, then loads what the
+        ''' device holds after it.
+        ''' </summary>
+        Private Sub ChangeAuthMode(ByVal sender As Object, ByVal e As EventArgs) Handles mnuAuthModeChange.Click
+            Dim wizard As New ChangeAuthMode.CWizardControl(Me.TargetDeviceManagementInfo, Me.TargetDevice, GetTemplate(), Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath, False)
+            If Not wizard.Execute() Then Return
+            Me.TargetDeviceManagementInfo = wizard.ResultManagementInfo
+            LoadDevice()
         End Sub
 
         Private Sub EditMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditAdd.Click, mnuEditModify.Click, mnuEditRemove.Click, mnuEditCopy.Click, mnuEditPaste.Click, mnuListColumnSetting.Click

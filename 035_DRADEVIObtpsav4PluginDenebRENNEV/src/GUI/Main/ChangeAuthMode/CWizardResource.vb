@@ -25,19 +25,19 @@ Public Class CWizardResource
             Case CAuthSetting.EAuthModeSimple.None
                 '認証機能なし
                 Return CResource.GetResource("AuthModeSimple_None", "", "")
-            Case CAuthSetting.EAuthModeSimple.Account
+            Case CAuthSetting.EAuthModeSimple.TrackAccount
                 'アカウントトラック（ユーザ単独）
                 Return CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
-            Case CAuthSetting.EAuthModeSimple.PasswordOnly
+            Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                 'パスワードのみアカウントトラック
                 Return CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
-            Case CAuthSetting.EAuthModeSimple.UserAuth_Device
+            Case CAuthSetting.EAuthModeSimple.UserAuth
                 'デバイスユーザ認証（ユーザ単独）
                 Return CResource.GetResource("AuthModeSimple_UserAuth_Device", "", "")
             Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 'ユーザ認証＋アカウントトラック
                 Return CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-            Case CAuthSetting.EAuthModeSimple.MiddleSvr_Account
+            Case CAuthSetting.EAuthModeSimple.MiddleServer
                 'サーバ認証＋ミドルサーバ（ユーザ認証）＋コピーミドルサーバ認証 +ユーザトラック
                 Return CResource.GetResource("AuthModeSimple_MiddleServer", "", "")
             ' Any value outside the six listed, including an unlisted integer cast to the enum,
@@ -63,38 +63,38 @@ Public Class CWizardResource
             Case CAuthSetting.EAuthModeSimple_MideVan.None
                 '認証機能なし
                 Return CResource.GetResource("AuthModeSimple_None", "", "")
-            Case CAuthSetting.EAuthModeSimple_MideVan.Account
+            Case CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
                 'アカウントトラック（ユーザ単独）
                 Return CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
-            Case CAuthSetting.EAuthModeSimple_MideVan.PasswordOnly
+            Case CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                 'パスワードのみアカウントトラック
                 Return CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
-            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuth_Device
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuth
                 'デバイスユーザ認証（ユーザ単独）
                 Return CResource.GetResource("AuthModeSimple_UserAuth_Device", "", "")
             Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                 'ユーザ認証＋アカウントトラック
                 Return CResource.GetResource("AuthModeSimple_UserAuthAndTrack_MideVan", "", "")
-            Case CAuthSetting.EAuthModeSimple_MideVan.MiddleSvr_Device
+            Case CAuthSetting.EAuthModeSimple_MideVan.Server
                 Return CResource.GetResource("AuthModeSimple_Server", "", "")
-            Case CAuthSetting.EAuthModeSimple_MideVan.MiddleSvr_Device_Account
+            Case CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                 Return CResource.GetResource("AuthModeSimple_TrackAndServer", "", "")
-            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackWithMiddleSvr_Device
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                 'サーバ認証+ミドルサーバ（アカウントトラックのみ認証）
                 Return CResource.GetResource("AuthModeSimple_UserAuthAndTrackAndServer", "", "")
-            Case CAuthSetting.EAuthModeSimple_MideVan.MiddleSvr_Device_With_UserAuthWithMiddleSvr_Device
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer
                 'サーバ認証+ミドルサーバ（ユーザ認証） 
                 Return CResource.GetResource("AuthModeSimple_UserAuthAndServer", "", "")
-            Case CAuthSetting.EAuthModeSimple_MideVan.MiddleSvr_Account
+            Case CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                 'サーバ認証＋ミドルサーバ（ユーザ認証）＋コピーミドルサーバ認証 +ユーザトラック
                 Return CResource.GetResource("AuthModeSimple_MiddleServer", "", "")
-            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuth_ExtServer
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                 'ユーザ認証ご外部サーバ認証
                 Return CResource.GetResource("AuthModeSimple_UserAuthAndExtServer", "", "")
-            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackWithExtSvr
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                 'ユーザ認証＋アカウントトラック＋外部サーバ認証
                 Return CResource.GetResource("AuthModeSimple_UserAuthAndTrackAndExtServer", "", "")
-            ' UNKNOWN, the starting value of CWizardSetting.AffterSimpleAuthenticateMode, ends up
+            ' ErrorMode, the starting value of CWizardSetting.AffterSimpleAuthenticateMode, ends up
             ' here and shows as an empty string.
             Case Else
                 Return ""

@@ -72,7 +72,7 @@ Public Class CWizardSetting
     ''' <summary>Ｂｏｘ消去オプションを設定できるか否か</summary>
     Private m_CanSetBoxDeleteOpt As Boolean = False
     ''' <summary>変更後のシンプル認証機能</summary>
-    Private m_AffterSimpleAuthenticateMode As EAuthModeSimple_MideVan = EAuthModeSimple_MideVan.UNKNOWN
+    Private m_AffterSimpleAuthenticateMode As EAuthModeSimple_MideVan = EAuthModeSimple_MideVan.ErrorMode
 
 #End Region
 
@@ -187,8 +187,8 @@ Public Class CWizardSetting
     ''' <summary>変更後のシンプル認証機能</summary>
     Public Property AffterSimpleAuthenticateMode() As EAuthModeSimple_MideVan
         Get
-            ' This stays UNKNOWN until something sets it; GetAuthModeDisplayExpression_MideVan turns
-            ' UNKNOWN into an empty string.
+            ' This stays ErrorMode until something sets it; GetAuthModeDisplayExpression_MideVan turns
+            ' ErrorMode into an empty string.
             Return m_AffterSimpleAuthenticateMode
         End Get
         Set(ByVal _Value As EAuthModeSimple_MideVan)

@@ -152,14 +152,14 @@ Public Class ChangeAuthModeWriteStartPanel
 
         Dim _AuthSettingTemplate As InterfaceDefine.Template.CAuthSettingTemplate = Nothing
 
-        ' These values are fallbacks, used only in the PIN server block below when the device
-        ' gives no usable MaxEntry or allocation. COMMON_ACCT_CODE halves the total, to 500
+        ' These values are fallbacks, used only in the server-with-track block below when the device
+        ' gives no usable MaxEntry or allocation. TrackAccount halves the total, to 500
         ' instead of 1000, or 50 instead of 100. The allocation fallback is 300 with
         ' IsUserControlCnt and 30 without.
         Dim MaxCountGakka As Integer = 0
         Dim MaxUserControlCount As Integer = 0
         ' 2009/05/20 List B02 S
-        If m_WizardSetting.AffterSimpleAuthenticateMode = DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.COMMON_ACCT_CODE Then
+        If m_WizardSetting.AffterSimpleAuthenticateMode = DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount Then
             ' 学課モードの場合
 
             If m_WizardSetting.Device.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SupportFunction.AppOption.IsUserControlCnt Then
@@ -194,20 +194,20 @@ Public Class ChangeAuthModeWriteStartPanel
 
         Select Case m_WizardSetting.AffterSimpleAuthenticateMode
 
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICE_ONLY
+            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth
 
                 ' ConvertItem builds a new AuthSetting that replaces the old one. Every field a
                 ' Case sets must therefore come after this assignment, or it would be lost.
-                ' AuthTemplateList must hold the index each mode uses: 0 for DEVICE_ONLY and the
-                ' non-PIN server modes, 1 for DEVICE_USER_INFO and the PIN server modes, and 2, 3
-                ' and 4 for the other three. A mode that matches no Case keeps the existing
+                ' AuthTemplateList must hold the index each mode uses: 0 for UserAuth and the
+                ' server modes without track, 1 for UserAuthAndTrack and the server modes with
+                ' track. A mode that matches no Case keeps the existing
                 ' AuthSetting, and the steps below edit it as it stands.
                 _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(0)
 
                 ' MFPへの設定を行う情報作成
                 m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = DataConvertV71.UnityToUnity.V20toV71.UserAuth.CAuthSetting.ConvertItem( _
                                                                                 _AuthSettingTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICE_USER_INFO
+            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
 
                 _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(1)
 
@@ -218,31 +218,7 @@ Public Class ChangeAuthModeWriteStartPanel
                 ' DeDeviceDataへの反映
                 m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AssignedAuthUser = m_WizardSetting.AssignedAuthUser.ToString
 
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICE_USER_INFO_PIN
-
-                _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(2)
-
-                ' MFPへの設定を行う情報作成
-                m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = DataConvertV71.UnityToUnity.V20toV71.UserAuth.CAuthSetting.ConvertItem( _
-                                                                                _AuthSettingTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
-
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICE_FINGER
-
-                _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(3)
-
-                ' MFPへの設定を行う情報作成
-                m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = DataConvertV71.UnityToUnity.V20toV71.UserAuth.CAuthSetting.ConvertItem( _
-                                                                                _AuthSettingTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
-
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LDAP_SIMPLE_BIND
-
-                _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(4)
-
-                ' MFPへの設定を行う情報作成
-                m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = DataConvertV71.UnityToUnity.V20toV71.UserAuth.CAuthSetting.ConvertItem( _
-                                                                                _AuthSettingTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
-
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SERVER_ONLY
+            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server
 
                 _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(0)
 
@@ -253,7 +229,7 @@ Public Class ChangeAuthModeWriteStartPanel
                 ' DeDeviceDataへの反映
                 m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AuthType = "Server"
 
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SERVER_ONLY_PIN
+            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
 
                 _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(1)
 
@@ -265,7 +241,7 @@ Public Class ChangeAuthModeWriteStartPanel
                 m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AuthType = "Server"
                 m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AssignedAuthUser = m_WizardSetting.AssignedAuthUser.ToString
 
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICEANDSERVER
+            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer
 
                 _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(0)
 
@@ -277,7 +253,7 @@ Public Class ChangeAuthModeWriteStartPanel
                 m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AuthType = "DeviceAndServer"
                 m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.DefaultAuthType = "Server"
 
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICEANDSERVER_PIN
+            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
 
                 _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(1)
 
@@ -290,7 +266,7 @@ Public Class ChangeAuthModeWriteStartPanel
                 m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.DefaultAuthType = "Server"
                 m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AssignedAuthUser = m_WizardSetting.AssignedAuthUser.ToString
 
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MIDDLESERVER
+            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
 
                 _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(0)
 
@@ -302,7 +278,7 @@ Public Class ChangeAuthModeWriteStartPanel
                 m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AuthType = "MiddleServer"
                 m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.DefaultAuthType = "ExtentionServer"
 
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICEANDMIDDLE
+            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
 
                 _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(0)
 
@@ -314,7 +290,7 @@ Public Class ChangeAuthModeWriteStartPanel
                 m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AuthType = "DeviceAndExtServer"
                 m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.DefaultAuthType = "ExtentionServer"
 
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICEANDMIDDLE_PIN
+            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
 
                 _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(1)
 
@@ -349,9 +325,9 @@ Public Class ChangeAuthModeWriteStartPanel
         End If
 
         ' 利用できるアプリにより処理を分ける
-        If m_WizardSetting.AffterSimpleAuthenticateMode = DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SERVER_ONLY_PIN OrElse _
-           m_WizardSetting.AffterSimpleAuthenticateMode = DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICEANDSERVER_PIN OrElse _
-           m_WizardSetting.AffterSimpleAuthenticateMode = DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICEANDMIDDLE_PIN Then
+        If m_WizardSetting.AffterSimpleAuthenticateMode = DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer OrElse _
+           m_WizardSetting.AffterSimpleAuthenticateMode = DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer OrElse _
+           m_WizardSetting.AffterSimpleAuthenticateMode = DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer Then
 
             ' The template assignment above replaced the allocation. This carries over the value
             ' the device has now, from DeviceDataB02, before it is checked below.
@@ -391,11 +367,11 @@ Public Class ChangeAuthModeWriteStartPanel
                 m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.ExtServerAllocation = UserCount.ToString
             End If
 
-            If m_WizardSetting.AffterSimpleAuthenticateMode = DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICEANDMIDDLE_PIN Then
+            If m_WizardSetting.AffterSimpleAuthenticateMode = DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer Then
 
                 ' The device-side count is what is left of MaxCount after the server allocation.
                 ' For example, with no usable MaxEntry, IsUserControlCnt set and a mode other than
-                ' COMMON_ACCT_CODE, MaxCount is 1000, and an allocation of 300 leaves "700". This
+                ' TrackAccount, MaxCount is 1000, and an allocation of 300 leaves "700". This
                 ' runs after the GetMaxCount limit above, so that limit does not apply to this
                 ' value.
                 m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AssignedAuthUser = (CStr(MaxCount - UserCount))
@@ -405,9 +381,9 @@ Public Class ChangeAuthModeWriteStartPanel
 
                 Select Case m_WizardSetting.AffterSimpleAuthenticateMode
 
-                    Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SERVER_ONLY_PIN
+                    Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
 
-                    Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICEANDSERVER_PIN
+                    Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
 
                 End Select
             End If
@@ -466,13 +442,13 @@ Public Class ChangeAuthModeWriteStartPanel
         ' 2010/10/13 List VLAN対応 S
 
         ' 書込前の認証モードが新認証(VLAN以外)だった場合にtrue(カウントアップが必要)
-        If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SERVER_ONLY AndAlso _
-           m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MIDDLESERVER AndAlso _
-           m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SERVER_ONLY_PIN AndAlso _
-           m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICEANDSERVER AndAlso _
-           m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICEANDMIDDLE AndAlso _
-           m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICEANDSERVER_PIN AndAlso _
-           m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICEANDMIDDLE_PIN Then
+        If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server AndAlso _
+           m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer AndAlso _
+           m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer AndAlso _
+           m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer AndAlso _
+           m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer AndAlso _
+           m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer AndAlso _
+           m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer Then
 
             If m_WizardSetting.Device.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SupportFunction.AppOption.IsUserControlCnt Then
 
@@ -506,7 +482,7 @@ Public Class ChangeAuthModeWriteStartPanel
 
         Select Case m_WizardSetting.AffterSimpleAuthenticateMode
 
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICE_ONLY
+            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth
 
                 ' Same template mapping as in SetDeDeviceData. The new AuthSetting replaces the
                 ' whole VLAN setting, so the field changes in each Case must follow it.
@@ -515,7 +491,7 @@ Public Class ChangeAuthModeWriteStartPanel
                 ' MFPへの設定を行う情報作成
                 m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting = DataConvertV71.UnityToUnity.V20toV71.UserAuth.CAuthSetting.ConvertItem( _
                                                                                 _AuthSettingTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICE_USER_INFO
+            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
 
                 _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(1)
 
@@ -526,31 +502,7 @@ Public Class ChangeAuthModeWriteStartPanel
                 ' DeDeviceDataへの反映
                 m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.AssignedAuthUser = m_WizardSetting.AssignedAuthUser.ToString
 
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICE_USER_INFO_PIN
-
-                _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(2)
-
-                ' MFPへの設定を行う情報作成
-                m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting = DataConvertV71.UnityToUnity.V20toV71.UserAuth.CAuthSetting.ConvertItem( _
-                                                                                _AuthSettingTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
-
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICE_FINGER
-
-                _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(3)
-
-                ' MFPへの設定を行う情報作成
-                m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting = DataConvertV71.UnityToUnity.V20toV71.UserAuth.CAuthSetting.ConvertItem( _
-                                                                                _AuthSettingTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
-
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.LDAP_SIMPLE_BIND
-
-                _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(4)
-
-                ' MFPへの設定を行う情報作成
-                m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting = DataConvertV71.UnityToUnity.V20toV71.UserAuth.CAuthSetting.ConvertItem( _
-                                                                                _AuthSettingTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
-
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SERVER_ONLY
+            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server
 
                 _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(0)
 
@@ -561,7 +513,7 @@ Public Class ChangeAuthModeWriteStartPanel
                 ' DeDeviceDataへの反映
                 m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.AuthType = "Server"
 
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SERVER_ONLY_PIN
+            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
 
                 _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(1)
 
@@ -573,7 +525,7 @@ Public Class ChangeAuthModeWriteStartPanel
                 m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.AuthType = "Server"
                 m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.AssignedAuthUser = m_WizardSetting.AssignedAuthUser.ToString
 
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICEANDSERVER
+            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer
 
                 _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(0)
 
@@ -585,7 +537,7 @@ Public Class ChangeAuthModeWriteStartPanel
                 m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.AuthType = "DeviceAndServer"
                 m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.DefaultAuthType = "Server"
 
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICEANDSERVER_PIN
+            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
 
                 _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(1)
 
@@ -598,7 +550,7 @@ Public Class ChangeAuthModeWriteStartPanel
                 m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.DefaultAuthType = "Server"
                 m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.AssignedAuthUser = m_WizardSetting.AssignedAuthUser.ToString
 
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MIDDLESERVER
+            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
 
                 _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(0)
 
@@ -610,7 +562,7 @@ Public Class ChangeAuthModeWriteStartPanel
                 m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.AuthType = "MiddleServer"
                 m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.DefaultAuthType = "ExtentionServer"
 
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICEANDMIDDLE
+            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
 
                 _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(0)
 
@@ -622,7 +574,7 @@ Public Class ChangeAuthModeWriteStartPanel
                 m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.AuthType = "DeviceAndExtServer"
                 m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.DefaultAuthType = "ExtentionServer"
 
-            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICEANDMIDDLE_PIN
+            Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
 
                 _AuthSettingTemplate = m_WizardSetting.AuthTemplateList(1)
 
@@ -656,9 +608,9 @@ Public Class ChangeAuthModeWriteStartPanel
         End If
 
         ' 利用できるアプリにより処理を分ける
-        If m_WizardSetting.AffterSimpleAuthenticateMode = DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SERVER_ONLY_PIN OrElse _
-           m_WizardSetting.AffterSimpleAuthenticateMode = DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICEANDSERVER_PIN OrElse _
-           m_WizardSetting.AffterSimpleAuthenticateMode = DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICEANDMIDDLE_PIN Then
+        If m_WizardSetting.AffterSimpleAuthenticateMode = DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer OrElse _
+           m_WizardSetting.AffterSimpleAuthenticateMode = DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer OrElse _
+           m_WizardSetting.AffterSimpleAuthenticateMode = DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer Then
 
             ' The current VLAN allocation is carried over from DeviceDataB02VLAN, because the
             ' template replaced it.
@@ -697,7 +649,7 @@ Public Class ChangeAuthModeWriteStartPanel
                 m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.ExtServerAllocation = UserCount.ToString
             End If
 
-            If m_WizardSetting.AffterSimpleAuthenticateMode = DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICEANDMIDDLE_PIN Then
+            If m_WizardSetting.AffterSimpleAuthenticateMode = DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer Then
 
                 ' As in SetDeDeviceData, the device-side count is MaxCount minus the allocation.
                 ' Here the fallback depends on the earlier mode. For example, a device that was
@@ -711,9 +663,9 @@ Public Class ChangeAuthModeWriteStartPanel
 
                 Select Case m_WizardSetting.AffterSimpleAuthenticateMode
 
-                    Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SERVER_ONLY_PIN
+                    Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
 
-                    Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DEVICEANDSERVER_PIN
+                    Case DeviceDS.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
 
                 End Select
             End If
