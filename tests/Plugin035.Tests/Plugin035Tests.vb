@@ -305,6 +305,41 @@ Public Class Plugin035Tests
     End Sub
 
     <Fact>
+    Public Sub UserAddedInItsPageTakesTheTemplateChosen()
+        ' The program's user templates (Systemdata\Template\Template.xml beside the data folder): the
+        ' second limits the total prints to 500.
+        Dim plugin As CDenebRENNEVOPh10Plugin = NewPlugin()
+        plugin.DataFolderPath = Path.Combine(m_Folder, "Data") & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(plugin.DataFolderPath)
+        Dim templates As PluginDefine.Template.CTemplate = PluginDefine.Template.CTemplate.CreateInstance(Path.Combine(m_Folder, "Template", "Template.xml"))
+        templates.UserTemplateListV50.Add(New PluginDefine.Template.CUserSettingTemplateV50 With {.TemplateName = "Standard", .IsDefault = True})
+        Dim limited As New PluginDefine.Template.CUserSettingTemplateV50 With {.TemplateName = "Limited"}
+        limited.Template.AuthUserSetting.TotalPrint.IsLimitOn = True
+        limited.Template.AuthUserSetting.TotalPrint.LimitValue = 500
+        templates.UserTemplateListV50.Add(limited)
+        templates.Save()
+        Dim view As FDeviceView = Open(plugin)
+
+        ' The users page's Add: the template list, where Limited is chosen, then the user's editor.
+        Dim userView As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Dim asked As List(Of String) = Answering(Sub() Find(Of Button)(userView, "btnAdd_AcsD").PerformClick(),
+                                                 Sub(dialog)
+                                                     Select Case dialog.Name
+                                                         Case "FList"
+                                                             Find(Of ListView)(dialog, "lstTemplate").Items(1).Selected = True
+                                                         Case "FEdit"
+                                                             Find(Of TextBox)(dialog, "txtUserName").Text = "carol"
+                                                             Find(Of TextBox)(dialog, "txtPassword").Text = "carol-pass"
+                                                     End Select
+                                                 End Sub)
+        Assert.Equal({"FList", "FEdit"}, asked)
+        Dim carol As CUserInfo = view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Single(Function(u) u.AuthUserSetting.UserName = "carol")
+        Assert.True(carol.AuthUserSetting.TotalPrint.IsLimitOn)
+        Assert.Equal("500", carol.AuthUserSetting.TotalPrint.Limit)
+        Assert.Equal("carol-pass", carol.AuthUserSetting.Password)
+    End Sub
+
+    <Fact>
     Public Sub SpeedDialsOfAnOldDeviceAreAddedToTheFreeNumbersAndWritten()
         ' The old device (stubs/OldDeviceImport): a PI3502 at 127.0.0.1 whose export holds two entries.
         Dim oldDevices As String = Path.Combine(m_Folder, "old")
