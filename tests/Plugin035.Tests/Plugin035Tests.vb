@@ -305,7 +305,7 @@ Public Class Plugin035Tests
     End Sub
 
     <Fact>
-    Public Sub UserAddedInItsPageTakesTheTemplateChosen()
+    Public Sub UserAddedInItsPageTakesTheTemplateChosenAndIsWritten()
         ' The program's user templates (Systemdata\Template\Template.xml beside the data folder): the
         ' second limits the total prints to 500.
         Dim plugin As CDenebRENNEVOPh10Plugin = NewPlugin()
@@ -333,10 +333,17 @@ Public Class Plugin035Tests
                                                      End Select
                                                  End Sub)
         Assert.Equal({"FList", "FEdit"}, asked)
+        Assert.Contains("carol", Find(Of ListView)(userView, "lstUser").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
         Dim carol As CUserInfo = view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Single(Function(u) u.AuthUserSetting.UserName = "carol")
         Assert.True(carol.AuthUserSetting.TotalPrint.IsLimitOn)
         Assert.Equal("500", carol.AuthUserSetting.TotalPrint.Limit)
         Assert.Equal("carol-pass", carol.AuthUserSetting.Password)
+        view.SetMenuEnabled()
+        Answering(Sub() Assert.True(view.WriteDevice()))
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"alice", "bob", "carol"}, UserNames(reopened))
+        Assert.Equal("500", reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Single(Function(u) u.AuthUserSetting.UserName = "carol").AuthUserSetting.TotalPrint.Limit)
     End Sub
 
     <Fact>

@@ -378,7 +378,7 @@ Namespace GUI.MdiChild.AuthSetting
                     .OriginalUserInfo = objAdd.Copy()
                     .UserBoxCount = 0
                     If .ShowDialog() = Windows.Forms.DialogResult.OK Then
-                        .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Entry
+                        .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended
                         .EditUserInfo.IsDisplayValue = True
 
                         m_DeviceInfo.DeviceData.Authentication.UserCollection.Add(.EditUserInfo)
