@@ -1,4 +1,4 @@
-' Plug-ins 171 and 174 compile this file too, with ICARUSPH10PLUGIN or IT5PH33PLUGIN defined: their SdkLibs are V6.5 and V6.7.
+' Plug-ins 171, 174 and 035 compile this file too, with ICARUSPH10PLUGIN, IT5PH33PLUGIN or DENEBRENNEVOPH10PLUGIN defined: their SdkLibs are V6.5, V6.7 and V7.1.
 #If ICARUSPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
 Imports DRADEVIO.bt.psa.v4.SdkLibV65.ComSequence
@@ -7,6 +7,10 @@ Imports SdkLib = DRADEVIO.bt.psa.v4.SdkLibV65
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
 Imports DRADEVIO.bt.psa.v4.SdkLibV67.ComSequence
 Imports SdkLib = DRADEVIO.bt.psa.v4.SdkLibV67
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
+Imports DRADEVIO.bt.psa.v4.SdkLibV71.ComSequence
+Imports SdkLib = DRADEVIO.bt.psa.v4.SdkLibV71
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Library
 Imports DRADEVIO.bt.psa.v4.SdkLibV62.ComSequence
@@ -112,11 +116,20 @@ Namespace GUI.Main.ChangeAuthMode
         Private Sub WriteAuthSetting()
             Dim sequence As IComExecutable
             With Me.WizardSetting
+#If DENEBRENNEVOPH10PLUGIN Then
+                ' SdkLib 163's sequences take the VLAN flag too.
+                If .ManagementInfo.IsLocalFileManagement Then
+                    sequence = New CChangeAuthModeWriteLocal(.Device, .LogFolderPath, .DataFolderPath, .CryptoKey, .IsVLAN_Detail)
+                Else
+                    sequence = New CChangeAuthModeWriteSequence(.Device, .LogFolderPath, .DataFolderPath, .CryptoKey, .IsVLAN_Detail)
+                End If
+#Else
                 If .ManagementInfo.IsLocalFileManagement Then
                     sequence = New CChangeAuthModeWriteLocal(.Device, .LogFolderPath, .DataFolderPath, .CryptoKey)
                 Else
                     sequence = New CChangeAuthModeWriteSequence(.Device, .LogFolderPath, .DataFolderPath, .CryptoKey)
                 End If
+#End If
                 sequence.DeviceManagementInfo = .ManagementInfo
                 sequence.Parent = Me
                 Using progress As New SdkLib.Gui.FCommonProgress
