@@ -172,4 +172,86 @@ Public Class Plugin169Tests
         Assert.Equal({"Office saved", "Lab saved"}, TrackNames(Open(NewPlugin())))
     End Sub
 
+    ''' <summary>
+    ''' Runs the action while a timer answers, as a user would, the file dialog (with the path) and the
+    ''' pages of the import wizard (165): the first send mode offered, the delimiter as found, each
+    ''' field on the column at its own position, every record. Returns the dialogs seen.
+    ''' </summary>
+    Private Shared Function Importing(ByVal action As Action, ByVal fileName As String) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim answered As New HashSet(Of Form)
+        Dim click As Action(Of Form, String) = Sub(f, name) f.BeginInvoke(New Action(AddressOf Find(Of Button)(f, name).PerformClick))
+        Dim activate As Action(Of Form) = Sub(f) GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim page As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
+                                   If page Is Nothing Then Return
+                                   ' A wizard page is answered once; the file dialog and a message box on it until they close.
+                                   If page.GetType().Name.StartsWith("F") AndAlso Not answered.Add(page) Then Return
+                                   seen.Add(page.GetType().Name)
+                                   Select Case page.GetType().Name
+                                       Case "FFileImportFileSelecter"
+                                           Dim modes As CheckedListBox = Find(Of CheckedListBox)(page, "clbSendMode")
+                                           modes.SelectedIndex = 0
+                                           modes.SetItemChecked(0, True)
+                                           click(page, "btnNext_Acs")
+                                       Case "FCsvTextDelimiterSetting"
+                                           If Find(Of ListView)(page, "lstData").Items.Count = 0 Then activate(page)
+                                           click(page, "btnNext_Acs")
+                                       Case "FCsvTextItemSetting"
+                                           Dim items As ListView = Find(Of ListView)(page, "lstItems")
+                                           Dim columns As ListView = Find(Of ListView)(page, "lstColumns")
+                                           If items.Items.Count = 0 Then activate(page)
+                                           For i As Integer = 0 To Math.Min(items.Items.Count, columns.Items.Count) - 1
+                                               items.SelectedIndices.Clear() : items.Items(i).Selected = True
+                                               columns.SelectedIndices.Clear() : columns.Items(i).Selected = True
+                                               Find(Of Button)(page, "btnSet_Acs").PerformClick()
+                                           Next
+                                           click(page, "btnNext_Acs")
+                                       Case "FFileImportSelectRecord"
+                                           Dim list As ListView = Find(Of ListView)(page, "lstData")
+                                           If list.Items.Count = 0 Then activate(page)
+                                           For Each item As ListViewItem In list.Items
+                                               item.Selected = True
+                                           Next
+                                           Find(Of Button)(page, "btnSelect_Acs").PerformClick()
+                                           click(page, "btnImport_Acs")
+                                       Case Else
+                                           ' The file dialog (Mono's: the file name box is its editable combo box).
+                                           For Each box As ComboBox In Flatten(page).OfType(Of ComboBox).Where(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                                               box.Text = fileName
+                                           Next
+                                           page.BeginInvoke(New Action(AddressOf page.AcceptButton.PerformClick))
+                                   End Select
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Dispose()
+        End Try
+        Return seen
+    End Function
+
+    Private Shared Function Flatten(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(Flatten(c)))
+    End Function
+
+    <Fact>
+    Public Sub AddressBookImportedFromATabTextFileInTheWindow()
+        Dim view As FDeviceView = Open(NewPlugin())
+        ShowFunction(view, CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Dim file As String = Path.Combine(m_Folder, "abbr.txt")
+        IO.File.WriteAllText(file, "Dana" & vbTab & "dana" & vbTab & "dana@example.com" & vbCrLf & "Eve" & vbTab & "eve" & vbTab & "eve@example.com" & vbCrLf)
+
+        Dim seen As List(Of String) = Importing(Sub() ClickMenu(view, "MenuItem_0_3_0"), file)
+        Assert.Contains("FFileImportSelectRecord", seen)
+        Dim abbrs As IEnumerable(Of CAbbr) = view.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr)
+        Assert.Equal({"Sales", "Support", "Accounts"}, Registered(view.TargetDevice.DeviceData.Address.AbbrCollection))
+        Dim dana As CAbbr = Assert.Single(abbrs, Function(a) a.Name = "Dana")
+        Assert.Equal(CEnumDefine.EEditFlag.Appended, dana.EditFlag)
+        Assert.Equal("dana@example.com", dana.SendConfiguration.AddressInfo.EmailMode.ToInfo)
+        Assert.Single(abbrs, Function(a) a.Name = "Eve")
+    End Sub
+
 End Class

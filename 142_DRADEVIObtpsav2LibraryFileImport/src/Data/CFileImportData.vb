@@ -382,6 +382,21 @@ Namespace Data
             Return myResult
         End Function
 
+        ''' <summary>
+        ''' True when the result holds the device data of the version key: the device of DataObject.
+        ''' </summary>
+        Public Function ContainsDevice(ByVal key As String) As Boolean
+            Return myDataObject IsNot Nothing AndAlso myDataObject.Key() = key
+        End Function
+
+        ''' <summary>
+        ''' The device data held under the version key, or Nothing when the result holds none.
+        ''' </summary>
+        Public Function GetDevice(ByVal key As String) As DataObject.IDevice
+            If ContainsDevice(key) Then Return myDataObject
+            Return Nothing
+        End Function
+
 
 #End Region
 

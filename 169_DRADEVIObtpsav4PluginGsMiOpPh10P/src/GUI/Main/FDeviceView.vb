@@ -18,8 +18,10 @@ Namespace GUI.Main
         Friend WithEvents mnuLoadFromDevice As New ToolStripMenuItem
         Friend WithEvents mnuWriteToDevice As New ToolStripMenuItem
         Friend mnuFileImport As New ToolStripMenuItem
+        Friend WithEvents mnuFileImportFromFile As New ToolStripMenuItem
+        Friend WithEvents mnuFileImportFromLDAP As New ToolStripMenuItem
         ' Items that CMenu switches and whose windows or imports are not joined here: never shown.
-        Friend mnuFileImportFromFile, mnuFileImportFromFileAll, mnuFileImportFromOldDeviceFile, mnuFileImportFromDevice, mnuFileImportFromLDAP, mnuFileImportFromICCardFile, mnuFileImportFromICCardFileSerial, mnuFileImportFromHidICCardFile, mnuFileImportRtua, mnuFileExportRtua As New ToolStripMenuItem
+        Friend mnuFileImportFromFileAll, mnuFileImportFromOldDeviceFile, mnuFileImportFromDevice, mnuFileImportFromICCardFile, mnuFileImportFromICCardFileSerial, mnuFileImportFromHidICCardFile, mnuFileImportRtua, mnuFileExportRtua As New ToolStripMenuItem
         Friend mnuAbbrSetting, mnuAddressSettingClear, mnuAuthSetting, mnuAuthModeChange, mnuAuthCounterDivisionChange, mnuClearCounter, mnuClearCounterUser, mnuClearCounterTrack, mnuSettingLimit, mnuSettingLimitUser, mnuSettingLimitTrack As New ToolStripMenuItem
         Friend mnuFileExport As New ToolStripMenuItem
         Friend WithEvents mnuFileExportAddress As New ToolStripMenuItem
@@ -77,6 +79,8 @@ Namespace GUI.Main
             AddMenu(mnuFile, mnuWriteToDevice, "GUI.Main.FDeviceView.MenuItem_0_1")                   ' Write to device
             mnuFile.DropDownItems.Add(New ToolStripSeparator)
             AddMenu(mnuFile, mnuFileImport, "GUI.Main.FDeviceView.MenuItem_0_3")                      ' Import
+            AddMenu(mnuFileImport, mnuFileImportFromFile, "GUI.Main.FDeviceView.MenuItem_0_3_0")       ' From a file
+            AddMenu(mnuFileImport, mnuFileImportFromLDAP, "GUI.Main.FDeviceView.MenuItem_0_3_2")       ' From LDAP
             AddMenu(mnuFile, mnuFileExport, "GUI.Main.FDeviceView.MenuItem_0_4")                      ' Export
             AddMenu(mnuFileExport, mnuFileExportAddress, "GUI.Main.FDeviceView.MenuItem_0_4_0")       ' Address book
             AddMenu(mnuFileExport, mnuFileExportUser, "GUI.Main.FDeviceView.MenuItem_0_4_1")          ' Users
@@ -307,7 +311,73 @@ Namespace GUI.Main
             End If
         End Sub
 
-        Private Sub Export(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExportAddress.Click, mnuFileExportUser.Click, mnuFileExportTrack.Click, mnuFileExportAll.Click
+        ''' <summary>
+        ''' Imports the address book, the users or the account tracks (the selected page's) from a
+        ''' text, CSV or LDIF file or from LDAP (CFileAccess) and shows the data with them.
+        ''' </summary>
+        Private Sub ImportFromFileOrLDAP(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileImportFromFile.Click, mnuFileImportFromLDAP.Click
+            Dim access As New Controls.CFileAccess(Me, m_ParameterInfo, "")
+            Dim fromFile As Boolean = (sender Is mnuFileImportFromFile)
+            Dim device As DataObjectV345.CDevice = Me.TargetDevice
+            Dim result As String
+            Select Case m_CurrentFunction
+                Case CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AuthUserType
+                    result = If(fromFile, access.LoadUserFromFile(device), access.LoadUserFromLDAP(device))
+                Case CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AuthAccountType
+                    result = If(fromFile, access.LoadTrackFromFile(device), access.LoadTrackFromLDAP(device))
+                Case Else
+                    Dim intEntry, intEmpty, intError As Integer
+                    Utility.CAbbr.DataCount(device.DeviceData.Address.AbbrCollection, intEntry, intEmpty, intError)
+                    result = If(fromFile, access.LoadAbbrFromFile(intEmpty, intEmpty, device, 0), access.LoadAbbrFromLDAP(intEmpty, intEmpty, device, 0))
+            End Select
+            If result <> "" Then
+                Dim msg As New CMessageBox(m_Plugin.MessageBoxTitle)
+                msg.ShowErrorMsg(result, "")
+                Return
+            End If
+            Me.TargetDevice = device
+            BuildFunctionTree()
+        End Sub
+
+        ''' <summary>
+        ''' The first step of a file import (CFileAccess): the file is chosen and read into the
+        ''' request (its name, text and lines), for the import library to read. Status NONE: the
+        ''' file is read; CANCEL: none was chosen; ERROR_FILE_USE: it cannot be opened;
+        ''' ERROR_FILE_EMPTY: it holds nothing.
+        ''' </summary>
+        Public Function FileImportExecute(ByVal request As v2.Library.FileImportLib.Data.CRequest) As v2.Library.FileImportLib.Data.CResult
+            Dim result As New v2.Library.FileImportLib.Data.CResult
+            Using dialog As New OpenFileDialog With {.Filter = CResource.GetResource("FileType_ImportData", "", "")}
+                If dialog.ShowDialog(Me) <> DialogResult.OK Then
+                    result.Status = v2.Library.FileImportLib.Constant.Fixed.EStatus.CANCEL
+                    Return result
+                End If
+                Try
+                    request.ImportData.FileData = IO.File.ReadAllText(dialog.FileName, System.Text.Encoding.Default)
+                Catch ex As IO.IOException
+                    result.Status = v2.Library.FileImportLib.Constant.Fixed.EStatus.ERROR_FILE_USE
+                    Return result
+                End Try
+                request.ImportData.FileName = dialog.FileName
+                request.ImportData.FileLineData = request.ImportData.FileData.Replace(vbCrLf, vbLf).TrimEnd(ChrW(10)).Split(ChrW(10))
+                If request.ImportData.FileData = "" Then result.Status = v2.Library.FileImportLib.Constant.Fixed.EStatus.ERROR_FILE_EMPTY
+            End Using
+            Return result
+        End Function
+
+        ''' <summary>The address book, the users or the account tracks saved as tab text (CFileAccess).</summary>
+        Private Sub ExportTabText(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExportAddress.Click, mnuFileExportUser.Click, mnuFileExportTrack.Click
+            Dim data As DataObjectV345.Device.CDeviceData = Me.TargetDevice.DeviceData
+            If sender Is mnuFileExportAddress Then
+                GUI.Main.Controls.CFileAccess.SaveTabTextAbbr(data.Address, m_ParameterInfo)
+            ElseIf sender Is mnuFileExportUser Then
+                GUI.Main.Controls.CFileAccess.SaveTabTextUser(data.Authentication.UserCollection, m_ParameterInfo, m_ParameterInfo.IsAuthTypeServer(Me.TargetDevice))
+            Else
+                GUI.Main.Controls.CFileAccess.SaveTabTextTrack(data.Authentication.TrackCollection, m_ParameterInfo, data.Authentication.AuthSetting)
+            End If
+        End Sub
+
+        Private Sub Export(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExportAll.Click
             Using dialog As New SaveFileDialog With {.Filter = Utility.CConst.MFP_FILE_FILTER, .DefaultExt = Utility.CConst.MFP_FILE_EXT}
                 If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
                 If Not CLocalFileConctol.ExportToFile(Me.TargetDevice, Me.TargetDeviceManagementInfo, dialog.FileName, m_Plugin.CryptoKey) Then

@@ -59,7 +59,7 @@ Namespace GUI.Main.Controls
             ' The second argument is True only when the device's market area text equals "Japan".
             Me.setCommonSetting(abbr_request.CommonSetting, objDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.DeviceGeneralInfo.MarketArea = "Japan")
             With abbr_request.ImportLimitSetting
-                .Limit = PsaV2.Library.FileImportLib.Constant.Fixed.ELimit.None
+                .Limit = PsaV2.Library.FileImportLib.Constant.Fixed.ELimit.LIST_SELECT
                 .ListStartRowCount = intListStartRowCount
                 .ListSelectRowCount = intListSelectRowCount
             End With
@@ -98,12 +98,12 @@ Namespace GUI.Main.Controls
             FileObjectV23 = New PsaV2.DataObjectV23.CDevice()
             fileObjectV2345 = New DataObjectV345.CDevice()
 
-            ' A LoadFailed status from the first read does not end the load. The file is read
+            ' A NONE status (the file read, not yet imported) from the first read does not end the load. The file is read
             ' again for three device keys in turn: this model's own key, the V23 device key
             ' (converted V23 to V345), then the key of the result's own data object (V20 data).
             ' The first two queue entries on abbr_requestV3 for the V40 controller.
             Select Case abbr_resultV3.Status
-                Case PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.LoadFailed
+                Case PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.NONE
 
                     ' The first fallback looks for data stored under this model's own key.
                     If abbr_result.ContainsDevice(objDeviceInfo.Key) = True Then
@@ -137,31 +137,31 @@ Namespace GUI.Main.Controls
                             ' Every key is added exactly once per entry. Hashtable.Add throws
                             ' ArgumentException on a duplicate key, so adding a field twice breaks
                             ' the load.
-                            value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.No, globalAddress.AbbrNo)
-                            value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.Name, globalAddress.Name)
-                            value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.EmailAddress, globalAddress.SendConfiguration.AddressInfo.EmailMode.ToInfo)
-                            value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.FaxAddress, globalAddress.SendConfiguration.AddressInfo.FaxMode.PhoneNumber)
-                            value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.IfaxAddress, globalAddress.SendConfiguration.AddressInfo.IfaxMode.ToInfo)
+                            value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrNo, globalAddress.AbbrNo)
+                            value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrName, globalAddress.Name)
+                            value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.EmailToInfo, globalAddress.SendConfiguration.AddressInfo.EmailMode.ToInfo)
+                            value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.FaxPhoneNumber, globalAddress.SendConfiguration.AddressInfo.FaxMode.PhoneNumber)
+                            value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.IFaxToInfo, globalAddress.SendConfiguration.AddressInfo.IfaxMode.ToInfo)
                             value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SmbHost, globalAddress.SendConfiguration.AddressInfo.SmbMode.Host)
-                            value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SmbSharedFolder, globalAddress.SendConfiguration.AddressInfo.SmbMode.Folder)
+                            value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SmbFolder, globalAddress.SendConfiguration.AddressInfo.SmbMode.Folder)
                             value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SmbUser, globalAddress.SendConfiguration.AddressInfo.SmbMode.User)
                             value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SmbPassword, globalAddress.SendConfiguration.AddressInfo.SmbMode.Password)
                             value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.FtpAddress, globalAddress.SendConfiguration.AddressInfo.FtpServerMode.Address)
                             value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.FtpFolder, globalAddress.SendConfiguration.AddressInfo.FtpServerMode.Folder)
                             value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.FtpUser, globalAddress.SendConfiguration.AddressInfo.FtpServerMode.User)
                             value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.FtpPassword, globalAddress.SendConfiguration.AddressInfo.FtpServerMode.Password)
-                            value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.IPAddressFax, globalAddress.SendConfiguration.AddressInfo.IPAddressFaxMode.Host)
-                            value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SipFax, globalAddress.SendConfiguration.AddressInfo.SipFaxMode.PhoneNumber)
+                            value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.IPAddressFaxHost, globalAddress.SendConfiguration.AddressInfo.IPAddressFaxMode.Host)
+                            value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SipFaxPhoneNumber, globalAddress.SendConfiguration.AddressInfo.SipFaxMode.PhoneNumber)
                             value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.WebDavAddress, globalAddress.SendConfiguration.AddressInfo.WebDavMode.Address)
                             value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.WebDavFolder, globalAddress.SendConfiguration.AddressInfo.WebDavMode.Folder)
                             value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.WebDavUser, globalAddress.SendConfiguration.AddressInfo.WebDavMode.User)
                             value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.WebDavPassword, globalAddress.SendConfiguration.AddressInfo.WebDavMode.Password)
                             value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.EditFlag, globalAddress.EditFlag)
-                            value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SearchKey, globalAddress.SearchKey)
-                            ' BinData keeps the whole address object. When the file class is
+                            value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SerchKey, globalAddress.SearchKey)
+                            ' AbbrInfoObject keeps the whole address object. When the file class is
                             ' binary, that object is added to the device unchanged, and none of
                             ' the other keys are used.
-                            value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.BinData, globalAddress)
+                            value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrInfoObject, globalAddress)
 
                             abbr_requestV3.ImportData.DeviceData.AbbrCollection.Add(value)
                         Next
@@ -174,28 +174,28 @@ Namespace GUI.Main.Controls
 
                             localValue = New Hashtable()
                             localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, localAddress.SendConfiguration.AddressInfo.SendMode)
-                            localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.No, localAddress.AbbrNo)
-                            localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.Name, localAddress.Name)
-                            localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.EmailAddress, localAddress.SendConfiguration.AddressInfo.EmailMode.ToInfo)
-                            localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.FaxAddress, localAddress.SendConfiguration.AddressInfo.FaxMode.PhoneNumber)
-                            localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.IfaxAddress, localAddress.SendConfiguration.AddressInfo.IfaxMode.ToInfo)
+                            localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrNo, localAddress.AbbrNo)
+                            localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrName, localAddress.Name)
+                            localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.EmailToInfo, localAddress.SendConfiguration.AddressInfo.EmailMode.ToInfo)
+                            localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.FaxPhoneNumber, localAddress.SendConfiguration.AddressInfo.FaxMode.PhoneNumber)
+                            localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.IFaxToInfo, localAddress.SendConfiguration.AddressInfo.IfaxMode.ToInfo)
                             localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SmbHost, localAddress.SendConfiguration.AddressInfo.SmbMode.Host)
-                            localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SmbSharedFolder, localAddress.SendConfiguration.AddressInfo.SmbMode.Folder)
+                            localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SmbFolder, localAddress.SendConfiguration.AddressInfo.SmbMode.Folder)
                             localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SmbUser, localAddress.SendConfiguration.AddressInfo.SmbMode.User)
                             localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SmbPassword, localAddress.SendConfiguration.AddressInfo.SmbMode.Password)
                             localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.FtpAddress, localAddress.SendConfiguration.AddressInfo.FtpServerMode.Address)
                             localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.FtpFolder, localAddress.SendConfiguration.AddressInfo.FtpServerMode.Folder)
                             localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.FtpUser, localAddress.SendConfiguration.AddressInfo.FtpServerMode.User)
                             localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.FtpPassword, localAddress.SendConfiguration.AddressInfo.FtpServerMode.Password)
-                            localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.IPAddressFax, localAddress.SendConfiguration.AddressInfo.IPAddressFaxMode.Host)
-                            localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SipFax, localAddress.SendConfiguration.AddressInfo.SipFaxMode.PhoneNumber)
+                            localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.IPAddressFaxHost, localAddress.SendConfiguration.AddressInfo.IPAddressFaxMode.Host)
+                            localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SipFaxPhoneNumber, localAddress.SendConfiguration.AddressInfo.SipFaxMode.PhoneNumber)
                             localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.WebDavAddress, localAddress.SendConfiguration.AddressInfo.WebDavMode.Address)
                             localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.WebDavFolder, localAddress.SendConfiguration.AddressInfo.WebDavMode.Folder)
                             localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.WebDavUser, localAddress.SendConfiguration.AddressInfo.WebDavMode.User)
                             localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.WebDavPassword, localAddress.SendConfiguration.AddressInfo.WebDavMode.Password)
                             localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.EditFlag, localAddress.EditFlag)
-                            localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SearchKey, localAddress.SearchKey)
-                            localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.BinData, localAddress)
+                            localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SerchKey, localAddress.SearchKey)
+                            localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrInfoObject, localAddress)
 
                             abbr_requestV3.ImportData.DeviceData.AbbrCollection.Add(localValue)
                         Next
@@ -208,15 +208,15 @@ Namespace GUI.Main.Controls
                     ' 機種別の場合
 
                     If abbr_request.VersionKey Is Nothing OrElse "".Equals(abbr_request.VersionKey) Then
-                        abbr_resultV3.Status = PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.FileFormatNG
+                        abbr_resultV3.Status = PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_FORMAT
                     Else
                         ' abbr_resultV3 is replaced here, so the second Select below judges the
-                        ' outcome of the V40 import, not the first read. A LoadFailed reported
+                        ' outcome of the V40 import, not the first read. A NONE reported
                         ' below therefore comes from this call.
                         abbr_resultV3 = fileImportControllerAutoDetectv40.Execute(abbr_requestV3)
                     End If
 
-                Case PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.Success
+                Case PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.OK
 
                     fileObjectV2345.DeviceData = DataConvertV345.UnityToUnity.V20toV345.CConvertDevice.DataDataToV345(abbr_result.DataObject.DeviceData).Copy()
 
@@ -230,13 +230,13 @@ Namespace GUI.Main.Controls
             fileObjectV345 = New DataObjectV345.CDevice()
 
             Select Case abbr_resultV3.Status
-                Case PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.Success
+                Case PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.OK
                     'ファイルの途中を読み込む設定の場合
                     Select Case abbr_resultV3.LimitListSelect
                         ' Any other value leaves rowIndex at 0, the Integer default.
-                        Case PsaV3.Library.FileImportLibV40.Constant.Fixed.ELimitListSelect.HeadNo
+                        Case PsaV3.Library.FileImportLibV40.Constant.Fixed.ELimitListSelect.START_ROW
                             rowIndex = 0                            '０行目から
-                        Case PsaV3.Library.FileImportLibV40.Constant.Fixed.ELimitListSelect.SelectNo
+                        Case PsaV3.Library.FileImportLibV40.Constant.Fixed.ELimitListSelect.SELECT_ROW
                             ' rowIndex is passed to AddressAbbr as the start position in the
                             ' device's list.
                             rowIndex = intSelectRow  '選択された行から
@@ -247,7 +247,7 @@ Namespace GUI.Main.Controls
                     ipAddressFaxListFlg = False
                     ftpListFlg = False
                     webdavListFlg = False
-                    ' deviceType stays at the enum's zero value unless the dialog picks IPv6. It
+                    ' deviceType stays at the enum's zero value unless the dialog picks Color. It
                     ' is written as text into every IP address fax and SIP fax entry.
                     deviceType = 0
                     ftpPasv = False
@@ -275,10 +275,10 @@ Namespace GUI.Main.Controls
                     If (sipFaxListFlg Or ipAddressFaxListFlg Or ftpListFlg Or webdavListFlg) = True And IsLoadedBinFile(abbr_resultV3.FileClass) = False Then
                         filterDevice = New FFileImportOptionSetting(myParameterInfo, sipFaxListFlg, ipAddressFaxListFlg, ftpListFlg, webdavListFlg)
                         If filterDevice.ShowDialog(CType(myParentForm, System.Windows.Forms.IWin32Window)) = System.Windows.Forms.DialogResult.OK Then
-                            ' Only an IPv6 choice is taken over. Any other model leaves deviceType
+                            ' Only a Color choice is taken over. Any other model leaves deviceType
                             ' at its zero value.
-                            If filterDevice.DeviceType = DataObjectV345.Device.Common.CEnumDefine.TargetModelType.IPv6 Then
-                                deviceType = DataObjectV345.Device.Common.CEnumDefine.TargetModelType.IPv6
+                            If filterDevice.DeviceType = DataObjectV345.Device.Common.CEnumDefine.TargetModelType.Color Then
+                                deviceType = DataObjectV345.Device.Common.CEnumDefine.TargetModelType.Color
                             End If
                             ftpPasv = filterDevice.FtpPASV
                             ftpProxy = filterDevice.FtpProxy
@@ -301,7 +301,7 @@ Namespace GUI.Main.Controls
                         ' created above is left unused on this path.
                         If IsLoadedBinFile(abbr_resultV3.FileClass) = True Then
                             'バイナリで読込んだデータの場合、読込み済のデータを直接設定する。
-                            fileObjectV345.DeviceData.Address.AbbrCollection.Add(DirectCast(value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.BinData), DataObjectV345.Device.Address.CAbbr))
+                            fileObjectV345.DeviceData.Address.AbbrCollection.Add(DirectCast(value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrInfoObject), DataObjectV345.Device.Address.CAbbr))
 
                         Else
 #Region "インポート情報取得"
@@ -310,22 +310,22 @@ Namespace GUI.Main.Controls
                             ' no branch (for example Box or None) keeps the default send
                             ' configuration and gets only its name and search key.
                             globalAddress.SetDefault(True)
-                            globalAddress.Name = value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.Name)
+                            globalAddress.Name = value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrName)
 
                             'メルアド
                             If CInt(value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode)) = PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.Email Then
                                 globalAddress.SendConfiguration.AddressInfo.SendMode = "Email"
-                                globalAddress.SendConfiguration.AddressInfo.EmailMode.ToInfo = value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.EmailAddress)
+                                globalAddress.SendConfiguration.AddressInfo.EmailMode.ToInfo = value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.EmailToInfo)
                             ElseIf CInt(value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode)) = PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.Fax Then
                                 globalAddress.SendConfiguration.AddressInfo.SendMode = "Fax"
-                                globalAddress.SendConfiguration.AddressInfo.FaxMode.PhoneNumber = value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.FaxAddress)
+                                globalAddress.SendConfiguration.AddressInfo.FaxMode.PhoneNumber = value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.FaxPhoneNumber)
                             ElseIf CInt(value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode)) = PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.Ifax Then
                                 globalAddress.SendConfiguration.AddressInfo.SendMode = "Ifax"
-                                globalAddress.SendConfiguration.AddressInfo.IfaxMode.ToInfo = value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.IfaxAddress)
+                                globalAddress.SendConfiguration.AddressInfo.IfaxMode.ToInfo = value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.IFaxToInfo)
                             ElseIf CInt(value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode)) = PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.Smb Then
                                 globalAddress.SendConfiguration.AddressInfo.SendMode = "Smb"
                                 globalAddress.SendConfiguration.AddressInfo.SmbMode.Host = value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SmbHost)
-                                globalAddress.SendConfiguration.AddressInfo.SmbMode.Folder = value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SmbSharedFolder)
+                                globalAddress.SendConfiguration.AddressInfo.SmbMode.Folder = value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SmbFolder)
                                 globalAddress.SendConfiguration.AddressInfo.SmbMode.User = value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SmbUser)
                                 globalAddress.SendConfiguration.AddressInfo.SmbMode.Password = value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SmbPassword)
                             ElseIf CInt(value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode)) = PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.Ftp Then
@@ -350,7 +350,7 @@ Namespace GUI.Main.Controls
 
                             ElseIf CInt(value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode)) = PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.IPAddressFax Then
                                 globalAddress.SendConfiguration.AddressInfo.SendMode = "IPAddressFax"
-                                globalAddress.SendConfiguration.AddressInfo.IPAddressFaxMode.Host = value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.IPAddressFax)
+                                globalAddress.SendConfiguration.AddressInfo.IPAddressFaxMode.Host = value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.IPAddressFaxHost)
 
                                 ' Same rule as the FTP port: a missing or empty port keeps the
                                 ' default.
@@ -358,13 +358,13 @@ Namespace GUI.Main.Controls
                                 If ipAddressFaxPortNo <> "" Then
                                     globalAddress.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = ipAddressFaxPortNo
                                 End If
-                                ' The model is stored as the enum member's name, "IPv6" when that
+                                ' The model is stored as the enum member's name, "Color" when that
                                 ' was chosen in the dialog.
                                 globalAddress.FaxConfiguration.NetworkFaxMode.Model = deviceType.ToString
 
                             ElseIf CInt(value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode)) = PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.SipFax Then
                                 globalAddress.SendConfiguration.AddressInfo.SendMode = "SipFax"
-                                globalAddress.SendConfiguration.AddressInfo.SipFaxMode.PhoneNumber = value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SipFax)
+                                globalAddress.SendConfiguration.AddressInfo.SipFaxMode.PhoneNumber = value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SipFaxPhoneNumber)
 
                                 globalAddress.FaxConfiguration.NetworkFaxMode.Model = deviceType.ToString
 
@@ -388,7 +388,7 @@ Namespace GUI.Main.Controls
                                 globalAddress.SendConfiguration.AddressInfo.WebDavMode.IsProxy = webdavProxy
                             End If
 
-                            globalAddress.SearchKey = value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SearchKey)
+                            globalAddress.SearchKey = value.Item(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SerchKey)
 
                             fileObjectV345.DeviceData.Address.AbbrCollection.Add(globalAddress)
 #End Region
@@ -399,14 +399,14 @@ Namespace GUI.Main.Controls
                     Next value
 
 
-                    ' Item conversion is skipped only for the CatalogPageMarket market area.
-                    If objDeviceInfo.WhatIsMyMarketArea() <> DataObjectV345.Device.Common.CEnumDefine.MarketAreaType.CatalogPageMarket Then
+                    ' Item conversion is skipped only for the Japan market area.
+                    If objDeviceInfo.WhatIsMyMarketArea() <> DataObjectV345.Device.Common.CEnumDefine.MarketAreaType.Japan Then
                         Utility.CAbbr.ConvertItemData(fileObjectV345.DeviceData.Address.AbbrCollection)
                     End If
 
                     '機種別の場合、機器情報取得
-                    If abbr_resultV3.FileClass <> PsaV3.Library.FileImportLibV40.Constant.Fixed.EFileClass.BinFile AndAlso
-                        abbr_resultV3.FileClass <> PsaV3.Library.FileImportLibV40.Constant.Fixed.EFileClass.BinFile23 Then
+                    If abbr_resultV3.FileClass <> PsaV3.Library.FileImportLibV40.Constant.Fixed.EFileClass.BIN AndAlso
+                        abbr_resultV3.FileClass <> PsaV3.Library.FileImportLibV40.Constant.Fixed.EFileClass.BIN Then
                         ' This check runs only for text imports, when the device's network fax
                         ' type is SIP fax and at least one entry was built.
                         If objDeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.NetworkFaxPermanentInf.NetworkFaxSetting.IsFaxTypeSipFax AndAlso fileObjectV345.DeviceData.Address.AbbrCollection.Count > 0 Then
@@ -451,24 +451,24 @@ Namespace GUI.Main.Controls
                 Case PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.Cancel
                     LoadAbbrFromFile = "Message_CancelDataLoad"
 
-                Case PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.LoadFailed
+                Case PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.NONE
                     LoadAbbrFromFile = "Message_FailedDataLoad"
-                Case PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.EmptyFileError
+                Case PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_EMPTY
                     LoadAbbrFromFile = "Message_FailedFileEmpty"
 
-                Case PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.NoDataError
+                Case PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_TARGET_NOTHING
                     LoadAbbrFromFile = "Message_FailedFileDataNothing"
 
-                Case PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.FileFormatNG
+                Case PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_FORMAT
                     LoadAbbrFromFile = "Message_FailedFileFormat"
 
-                Case PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.FileSelectCancel
+                Case PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_SELECT
                     LoadAbbrFromFile = "Message_FailedFileSelect"
-                Case PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.UsingError
+                Case PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_USE
                     LoadAbbrFromFile = "Message_FailedFileUsing"
-                Case PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.ExportPasswordError
+                Case PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_UNMATCH_PASSWORD
                     LoadAbbrFromFile = "Message_FailedFileUnmatchPassword"
-                Case PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.FileUnsupportedError
+                Case PsaV3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_UNSUPPORTED_FILE_FORMAT
                     LoadAbbrFromFile = "Message_FailedFileUnsuportedFormat"
             End Select
 

@@ -41,14 +41,14 @@ Partial Public Class CFileAccess
 
             With .ImportLimitSetting
 
-                .Limit = DRADEVIO.bt.psa.v2.Library.FileImportLib.Constant.Fixed.ELimit.LimitOverEntity
+                .Limit = DRADEVIO.bt.psa.v2.Library.FileImportLib.Constant.Fixed.ELimit.LIMIT_YES
                 ' Caps the rows taken from the file at the number of free track slots on the
                 ' device. For example, 3 free slots means at most 3 rows are imported.
                 .LimitMaxRowCount = Utility.CTrack.GetEmptyCount(objDeviceInfo.DeviceData.Authentication)                                '追加数設定
 
             End With
 
-            .ImportItem = DRADEVIO.bt.psa.v2.Library.FileImportLib.Constant.Fixed.EImportItem.UserData
+            .ImportItem = DRADEVIO.bt.psa.v2.Library.FileImportLib.Constant.Fixed.EImportItem.TRACK
 
             With .TrackRequestItems
 
@@ -96,12 +96,12 @@ Partial Public Class CFileAccess
         Dim tmpV345Device As New DRADEVIO.bt.psa.v4.DataObjectV345.CDevice
 
         Select Case (resultV3.Status)
-            Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.NoError
+            Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.NONE
                 '比較対象のデバイス情報を取得する
                 If (resultV2.ContainsDevice(objDeviceInfo.Key)) Then
                     'ユニティへのdeviceコピー
                     tmpV345Device.DeviceDataB02 = DirectCast(resultV2.GetDevice(objDeviceInfo.Key), DRADEVIO.bt.psa.v4.DataObjectV345.CDevice).DeviceDataB02.Copy
-                    ' Each track is packed into a Hashtable keyed by ETrackKey. TrackInformation
+                    ' Each track is packed into a Hashtable keyed by ETrackKey. TrackInfoObject
                     ' carries the whole track object, which is what a binary file load uses later.
                     For Each TmpTrackV3 As DRADEVIO.bt.psa.v4.DataObjectV345.Device.UserAuth.CTrackInfo In tmpV345Device.DeviceDataB02.Authentication.TrackCollection
                         Dim argValuesV3 As New Collections.Hashtable
@@ -109,7 +109,7 @@ Partial Public Class CFileAccess
                         argValuesV3.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackPassword, TmpTrackV3.TrackSetting.TrackPassword)
                         argValuesV3.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackInfo, TmpTrackV3.TrackSetting.TrackInfo)
                         argValuesV3.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.EditFlag, TmpTrackV3.EditFlag)
-                        argValuesV3.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackInformation, TmpTrackV3)
+                        argValuesV3.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackInfoObject, TmpTrackV3)
 
                         requestV3.ImportData.DeviceData.TrackCollection.Add(argValuesV3)
                     Next
@@ -122,12 +122,12 @@ Partial Public Class CFileAccess
                         requestV3.ImportData.DeviceData.TrackType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.None
 
                     ElseIf Users = "OnWithUserAuthentication" Then
-                        requestV3.ImportData.DeviceData.TrackType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.WithUser
+                        requestV3.ImportData.DeviceData.TrackType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.OnWithUserAuthentication
                     ElseIf Users = "AccountPassword" Then
-                        requestV3.ImportData.DeviceData.TrackType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.WithAccount
+                        requestV3.ImportData.DeviceData.TrackType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.AccountPassword
                     ElseIf Users = "Password" Then
-                        ' "Password" maps to WithNone, not to a password-specific value.
-                        requestV3.ImportData.DeviceData.TrackType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.WithNone
+                        ' "Password" maps to ETrackType.Password.
+                        requestV3.ImportData.DeviceData.TrackType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.Password
                     End If
                 ElseIf (resultV2.ContainsDevice(tmpV2Device.Key)) Then
                     ' Older-format data is copied and then converted to the current format, so the
@@ -141,7 +141,7 @@ Partial Public Class CFileAccess
                         argValuesV3.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackPassword, TmpTrackV3.TrackSetting.TrackPassword)
                         argValuesV3.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackInfo, TmpTrackV3.TrackSetting.TrackInfo)
                         argValuesV3.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.EditFlag, TmpTrackV3.EditFlag)
-                        argValuesV3.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackInformation, TmpTrackV3)
+                        argValuesV3.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackInfoObject, TmpTrackV3)
 
                         requestV3.ImportData.DeviceData.TrackCollection.Add(argValuesV3)
                     Next
@@ -151,28 +151,28 @@ Partial Public Class CFileAccess
                         requestV3.ImportData.DeviceData.TrackType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.None
 
                     ElseIf Users = "OnWithUserAuthentication" Then
-                        requestV3.ImportData.DeviceData.TrackType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.WithUser
+                        requestV3.ImportData.DeviceData.TrackType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.OnWithUserAuthentication
                     ElseIf Users = "AccountPassword" Then
-                        requestV3.ImportData.DeviceData.TrackType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.WithAccount
+                        requestV3.ImportData.DeviceData.TrackType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.AccountPassword
                     ElseIf Users = "Password" Then
-                        requestV3.ImportData.DeviceData.TrackType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.WithNone
+                        requestV3.ImportData.DeviceData.TrackType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.Password
                     End If
                 ElseIf (resultV2.ContainsDevice(resultV2.DataObject.Key)) Then
                     V20toV345.CConvertDevice.DataDataToV345(DirectCast(resultV2.GetDevice(resultV2.DataObject.Key), DRADEVIO.bt.psa.v2.DataObject.CDevice).DeviceDataB02).Copy()
                 End If
 
                 ' Without a target version key the controller is skipped and the status becomes
-                ' NoTargetDataVersion.
+                ' ERROR_FILE_FORMAT.
                 If requestV2.VersionKey Is Nothing OrElse "".Equals(requestV2.VersionKey) Then
-                    resultV3.Status = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.NoTargetDataVersion
+                    resultV3.Status = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_FORMAT
                 Else
                     ' Replaces resultV3 with the controller's output, and its
                     ' DeviceData.TrackCollection feeds the merge below.
                     resultV3 = controller.Execute(requestV3)
                 End If
 
-            Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.CantDataLoad
-                Dim tmpDevice As DRADEVIO.bt.psa.v4.DataObjectV345.CDevice = V20toV345.CConvertDevice.DataDataToV345(resultV2.DataObject.DeviceData)
+            Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.OK
+                Dim tmpDevice As DRADEVIO.bt.psa.v4.DataObjectV345.Device.CDeviceData = V20toV345.CConvertDevice.DataDataToV345(resultV2.DataObject.DeviceData)
                 tmpDevice.Copy()
         End Select
 
@@ -182,7 +182,7 @@ Partial Public Class CFileAccess
         With resultV3
 
             Select Case (.Status)
-                Case DRADEVIO.bt.psa.v3.Library.FileExportLibV40.Constant.Fixed.EStatus.NoError
+                Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.OK
 
                     For Each argValuesV3 As Collections.Hashtable In .DeviceData.TrackCollection
 
@@ -198,8 +198,8 @@ Partial Public Class CFileAccess
                         Else
                             ' The track ID is cleared so the reused object does not carry the ID
                             ' it had in the file.
-                            DirectCast(argValuesV3(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackInformation), DRADEVIO.bt.psa.v4.DataObjectV345.Device.UserAuth.CTrackInfo).TrackSetting.TrackID = ""
-                            objDestDevice.DeviceData.Authentication.TrackCollection.Add(DirectCast(argValuesV3(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackInformation), DRADEVIO.bt.psa.v4.DataObjectV345.Device.UserAuth.CTrackInfo))
+                            DirectCast(argValuesV3(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackInfoObject), DRADEVIO.bt.psa.v4.DataObjectV345.Device.UserAuth.CTrackInfo).TrackSetting.TrackID = ""
+                            objDestDevice.DeviceData.Authentication.TrackCollection.Add(DirectCast(argValuesV3(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackInfoObject), DRADEVIO.bt.psa.v4.DataObjectV345.Device.UserAuth.CTrackInfo))
                         End If
 
                     Next
@@ -224,23 +224,23 @@ Partial Public Class CFileAccess
                         msg = "Message_FailedDataLoad"
                     End If
 
-                Case DRADEVIO.bt.psa.v3.Library.FileExportLibV40.Constant.Fixed.EStatus.CancelSave
+                Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.CANCEL
                     msg = "Message_CancelDataLoad"
-                Case DRADEVIO.bt.psa.v3.Library.FileExportLibV40.Constant.Fixed.EStatus.CantDataSave
+                Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.NONE
                     msg = "Message_FailedDataLoad"
-                Case DRADEVIO.bt.psa.v3.Library.FileExportLibV40.Constant.Fixed.EStatus.EmptyFile
+                Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_EMPTY
                     msg = "Message_FailedFileEmpty"
-                Case DRADEVIO.bt.psa.v3.Library.FileExportLibV40.Constant.Fixed.EStatus.ErrorFile
+                Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_FORMAT
                     msg = "Message_FailedFileFormat"
-                Case DRADEVIO.bt.psa.v3.Library.FileExportLibV40.Constant.Fixed.EStatus.HasNoData
+                Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_TARGET_NOTHING
                     msg = "Message_FailedFileDataNothing"
-                Case DRADEVIO.bt.psa.v3.Library.FileExportLibV40.Constant.Fixed.EStatus.NotSelectFile
+                Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_SELECT
                     msg = "Message_FailedFileSelect"
-                Case DRADEVIO.bt.psa.v3.Library.FileExportLibV40.Constant.Fixed.EStatus.NotUseOptionExpect
+                Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_USE
                     msg = "Message_FailedFileUsing"
-                Case DRADEVIO.bt.psa.v3.Library.FileExportLibV40.Constant.Fixed.EStatus.PasswordMissmatch
+                Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_UNMATCH_PASSWORD
                     msg = "Message_FailedFileUnmatchPassword"
-                Case DRADEVIO.bt.psa.v3.Library.FileExportLibV40.Constant.Fixed.EStatus.UnsuportedFileFormat
+                Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_UNSUPPORTED_FILE_FORMAT
                     msg = "Message_FailedFileUnsuportedFormat"
 
             End Select

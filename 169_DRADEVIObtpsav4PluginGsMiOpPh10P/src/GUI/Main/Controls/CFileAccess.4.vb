@@ -52,7 +52,7 @@ Namespace GUI.Main.Controls
 
             '共通制限設定
             Dim objImportLimitSetting As v2FileImportLibDataInfoParameterCLimitSetting = v2Request.ImportLimitSetting
-            objImportLimitSetting.Limit = v2FileImportLibConstantFixed.ELimit.IMPORT_LIMIT
+            objImportLimitSetting.Limit = v2FileImportLibConstantFixed.ELimit.LIMIT_YES
             ' The import is limited to the count returned by CUser.GetEmptyCount for the device's
             ' authentication data.
             objImportLimitSetting.LimitMaxRowCount = CUser.GetEmptyCount(objDeviceInfo.DeviceData.Authentication)
@@ -113,12 +113,12 @@ Namespace GUI.Main.Controls
 
             Dim objDeviceV20 As v23DataObjCDevice = New v23DataObjCDevice
             Dim objDevice As CDevice = New CDevice
-            ' When the v2 import reports NG, the user data is repacked into v3 hashtables and run
+            ' When the v2 read reports NONE (the file read, not yet imported), the user data is repacked into v3 hashtables and run
             ' again through the v3 controller. The second Select below reads the status that
             ' results from that run.
             Select Case v3Result.Status
 
-                Case v3FileImportLibConstantFixed.EStatus.NG
+                Case v3FileImportLibConstantFixed.EStatus.NONE
 
                     Dim objUserInf As CUserInfo
                     Dim objUserV40 As Hashtable
@@ -132,22 +132,22 @@ Namespace GUI.Main.Controls
                             objUserV40.Add(v3FileImportLibConstantFixed.EUserKey.USERNAME, objUserInf.AuthUserSetting.UserName)
                             objUserV40.Add(v3FileImportLibConstantFixed.EUserKey.PASSWORD, objUserInf.AuthUserSetting.Password)
                             objUserV40.Add(v3FileImportLibConstantFixed.EUserKey.ADDRESS, objUserInf.AuthUserSetting.Address)
-                            objUserV40.Add(v3FileImportLibConstantFixed.EUserKey.TRACK_NAME, objUserInf.AuthUserSetting.TrackName)
-                            objUserV40.Add(v3FileImportLibConstantFixed.EUserKey.RECORD_FLAG, objUserInf.EditFlag)
-                            objUserV40.Add(v3FileImportLibConstantFixed.EUserKey.DATA_CONTAINER, objUserInf)
+                            objUserV40.Add(v3FileImportLibConstantFixed.EUserKey.TrackName, objUserInf.AuthUserSetting.TrackName)
+                            objUserV40.Add(v3FileImportLibConstantFixed.EUserKey.EditFlag, objUserInf.EditFlag)
+                            objUserV40.Add(v3FileImportLibConstantFixed.EUserKey.UserInfoObject, objUserInf)
                             If boolAuthTypeServer Then
                                 'サーバサポートならば、サーバ名を追加
-                                objUserV40.Add(v3FileImportLibConstantFixed.EUserKey.SERVER_NAME, objUserInf.AuthUserSetting.ServerName)
+                                objUserV40.Add(v3FileImportLibConstantFixed.EUserKey.AuthServerName, objUserInf.AuthUserSetting.ServerName)
                             End If
                             v3Request.ImportData.DeviceData.UserCollection.Add(objUserV40)
                         Next
                         Select Case objDevice.DeviceDataB02.Authentication.AuthSetting.AuthMode.AuthType
                             Case "Device"
-                                v3Request.ImportData.DeviceData.AuthType = v3FileImportLibConstantFixed.EAuthType.AUTHTYPE_DEVICE
+                                v3Request.ImportData.DeviceData.AuthType = v3FileImportLibConstantFixed.EAuthType.Device
                             Case "Server"
-                                v3Request.ImportData.DeviceData.AuthType = v3FileImportLibConstantFixed.EAuthType.AUTHTYPE_SERVER
+                                v3Request.ImportData.DeviceData.AuthType = v3FileImportLibConstantFixed.EAuthType.Server
                             Case Else
-                                v3Request.ImportData.DeviceData.AuthType = v3FileImportLibConstantFixed.EAuthType.AUTHTYPE_UNKNOWN
+                                v3Request.ImportData.DeviceData.AuthType = v3FileImportLibConstantFixed.EAuthType.None
                         End Select
                     ElseIf (v2Result.ContainsDevice(objDeviceV20.Key) = True) Then
                         objDeviceV20.DeviceDataB02 = DirectCast(v2Result.GetDevice(objDeviceV20.Key), v23DataObjCDevice).DeviceDataB02.Copy
@@ -157,18 +157,18 @@ Namespace GUI.Main.Controls
                             objUserV40.Add(v3FileImportLibConstantFixed.EUserKey.USERNAME, objUserInf.AuthUserSetting.UserName)
                             objUserV40.Add(v3FileImportLibConstantFixed.EUserKey.PASSWORD, objUserInf.AuthUserSetting.Password)
                             objUserV40.Add(v3FileImportLibConstantFixed.EUserKey.ADDRESS, objUserInf.AuthUserSetting.Address)
-                            objUserV40.Add(v3FileImportLibConstantFixed.EUserKey.TRACK_NAME, objUserInf.AuthUserSetting.TrackName)
-                            objUserV40.Add(v3FileImportLibConstantFixed.EUserKey.RECORD_FLAG, objUserInf.EditFlag)
-                            objUserV40.Add(v3FileImportLibConstantFixed.EUserKey.DATA_CONTAINER, objUserInf)
+                            objUserV40.Add(v3FileImportLibConstantFixed.EUserKey.TrackName, objUserInf.AuthUserSetting.TrackName)
+                            objUserV40.Add(v3FileImportLibConstantFixed.EUserKey.EditFlag, objUserInf.EditFlag)
+                            objUserV40.Add(v3FileImportLibConstantFixed.EUserKey.UserInfoObject, objUserInf)
                             v3Request.ImportData.DeviceData.UserCollection.Add(objUserV40)
                         Next
                         Select Case objDeviceV20.DeviceDataB02.Authentication.AuthSetting.AuthMode.AuthType
                             Case "Device"
-                                v3Request.ImportData.DeviceData.AuthType = v3FileImportLibConstantFixed.EAuthType.AUTHTYPE_DEVICE
+                                v3Request.ImportData.DeviceData.AuthType = v3FileImportLibConstantFixed.EAuthType.Device
                             Case "Server"
-                                v3Request.ImportData.DeviceData.AuthType = v3FileImportLibConstantFixed.EAuthType.AUTHTYPE_SERVER
+                                v3Request.ImportData.DeviceData.AuthType = v3FileImportLibConstantFixed.EAuthType.Server
                             Case Else
-                                v3Request.ImportData.DeviceData.AuthType = v3FileImportLibConstantFixed.EAuthType.AUTHTYPE_UNKNOWN
+                                v3Request.ImportData.DeviceData.AuthType = v3FileImportLibConstantFixed.EAuthType.None
                         End Select
                     ElseIf (v2Result.ContainsDevice(v2Result.DataObject.Key) = True) Then
                         objDevice.DeviceDataB02 = v4ConvertCV20_345.DataDataToV345(DirectCast(v2Result.GetDevice(v2Result.DataObject.Key), v2DataObjCDevice).DeviceDataB02).Copy
@@ -206,7 +206,7 @@ Namespace GUI.Main.Controls
                             objInsertUser.AuthUserSetting.UserName = objUserV40.Item(v3FileImportLibConstantFixed.EUserKey.USERNAME)
                             objInsertUser.AuthUserSetting.Password = objUserV40.Item(v3FileImportLibConstantFixed.EUserKey.PASSWORD)
                             objInsertUser.AuthUserSetting.Address = objUserV40.Item(v3FileImportLibConstantFixed.EUserKey.ADDRESS)
-                            objInsertUser.AuthUserSetting.TrackName = objUserV40.Item(v3FileImportLibConstantFixed.EUserKey.TRACK_NAME)
+                            objInsertUser.AuthUserSetting.TrackName = objUserV40.Item(v3FileImportLibConstantFixed.EUserKey.TrackName)
 
                             ' This is reset for every row so that a refused row does not block the
                             ' rows after it.
@@ -216,7 +216,7 @@ Namespace GUI.Main.Controls
                                 'サーバがサポートならば、登録可能かどうかのチェックを行う
                                 '現在設定されているサーバ情報にあるかどうかをチェックする.
                                 '新規インポートする場合にもチェックしないと保存時にエラーされる.
-                                strServerName = objUserV40.Item(v3FileImportLibConstantFixed.EUserKey.SERVER_NAME)
+                                strServerName = objUserV40.Item(v3FileImportLibConstantFixed.EUserKey.AuthServerName)
                                 ' A name passes if it matches the default server's name or any
                                 ' registered server name. An empty name is always refused, either
                                 ' here or by the ElseIf. Only the first refused row shows the
@@ -242,7 +242,7 @@ Namespace GUI.Main.Controls
                                     End If
                                     boolAddUserEnable = False
                                 End If
-                                objInsertUser.AuthUserSetting.ServerName = objUserV40.Item(v3FileImportLibConstantFixed.EUserKey.SERVER_NAME)
+                                objInsertUser.AuthUserSetting.ServerName = objUserV40.Item(v3FileImportLibConstantFixed.EUserKey.AuthServerName)
                             End If
 
                             If boolAddUserEnable Then
@@ -254,8 +254,8 @@ Namespace GUI.Main.Controls
                             intAddedRow = intAddedRow + 1
 
                             'ユーザー情報のAuthNoを空にしてからセット.
-                            CType(objUserV40.Item(v3FileImportLibConstantFixed.EUserKey.DATA_CONTAINER), CUserInfo).AuthUserSetting.AuthNo = ""
-                            objDeviceTemp.DeviceData.Authentication.UserCollection.Add(CType(objUserV40.Item(v3FileImportLibConstantFixed.EUserKey.DATA_CONTAINER), CUserInfo))
+                            CType(objUserV40.Item(v3FileImportLibConstantFixed.EUserKey.UserInfoObject), CUserInfo).AuthUserSetting.AuthNo = ""
+                            objDeviceTemp.DeviceData.Authentication.UserCollection.Add(CType(objUserV40.Item(v3FileImportLibConstantFixed.EUserKey.UserInfoObject), CUserInfo))
 
                         End If
 
@@ -304,7 +304,7 @@ Namespace GUI.Main.Controls
 
                     strResource = "Message_CancelDataLoad"
 
-                Case v3FileImportLibConstantFixed.EStatus.NG
+                Case v3FileImportLibConstantFixed.EStatus.NONE
 
                     strResource = "Message_FailedDataLoad"
 
@@ -312,7 +312,7 @@ Namespace GUI.Main.Controls
 
                     strResource = "Message_FailedFileEmpty"
 
-                Case v3FileImportLibConstantFixed.EStatus.ERROR_FILE_NO_DATA
+                Case v3FileImportLibConstantFixed.EStatus.ERROR_FILE_TARGET_NOTHING
 
                     strResource = "Message_FailedFileDataNothing"
 
@@ -324,15 +324,15 @@ Namespace GUI.Main.Controls
 
                     strResource = "Message_FailedFileSelect"
 
-                Case v3FileImportLibConstantFixed.EStatus.ERROR_FILE_USING
+                Case v3FileImportLibConstantFixed.EStatus.ERROR_FILE_USE
 
                     strResource = "Message_FailedFileUsing"
 
-                Case v3FileImportLibConstantFixed.EStatus.ERROR_FILE_UNMATCH_PASSWORD
+                Case v3FileImportLibConstantFixed.EStatus.ERROR_UNMATCH_PASSWORD
 
                     strResource = "Message_FailedFileUnmatchPassword"
 
-                Case v3FileImportLibConstantFixed.EStatus.ERROR_FILE_UNSUPPORTED_FORMAT
+                Case v3FileImportLibConstantFixed.EStatus.ERROR_UNSUPPORTED_FILE_FORMAT
 
                     strResource = "Message_FailedFileUnsuportedFormat"
 

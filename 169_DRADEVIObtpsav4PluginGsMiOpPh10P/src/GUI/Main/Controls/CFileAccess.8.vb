@@ -73,6 +73,9 @@ Namespace GUI.Main.Controls
             Return strResult
         End Function
 
+        ' The old-device file import (v3.Library.OldDeviceFileImport) is held by no part and its file format
+        ' is not known: its two imports and their common setting stay out of the build.
+#If OLDDEVICEFILEIMPORT Then
         ''' <summary>
         ''' Imports accounts from an old-device file into the device's track collection. Returns ""
         ''' on success, or a message key for failure or cancel.
@@ -231,6 +234,7 @@ Namespace GUI.Main.Controls
                 .IsJapan = blnZenkaku
             End With
         End Sub
+#End If
 
         ''' <summary>
         ''' Returns True when oIpInfo is one of the addresses that a registered server's host name
