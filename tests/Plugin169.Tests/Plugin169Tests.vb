@@ -173,8 +173,8 @@ Public Class Plugin169Tests
     End Sub
 
     ''' <summary>
-    ''' Runs the action while a timer answers, as a user would, the file dialog (with the path) and the
-    ''' pages of the import wizard (165): the first send mode offered, the delimiter as found, each
+    ''' Runs the action while a timer answers, as a user would, the file dialog (with the path), a
+    ''' message box, and the pages of the import wizard (165): the first send mode offered, the delimiter as found, each
     ''' field on the column at its own position, every record. Returns the dialogs seen.
     ''' </summary>
     Private Shared Function Importing(ByVal action As Action, ByVal fileName As String) As List(Of String)
@@ -252,6 +252,18 @@ Public Class Plugin169Tests
         Assert.Equal(CEnumDefine.EEditFlag.Appended, dana.EditFlag)
         Assert.Equal("dana@example.com", dana.SendConfiguration.AddressInfo.EmailMode.ToInfo)
         Assert.Single(abbrs, Function(a) a.Name = "Eve")
+    End Sub
+
+    <Fact>
+    Public Sub AddressBookSavedAsTabTextFromTheWindow()
+        Dim view As FDeviceView = Open(NewPlugin())
+        ShowFunction(view, CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Dim file As String = Path.Combine(m_Folder, "saved-abbr.txt")
+
+        Importing(Sub() ClickMenu(view, "MenuItem_0_4_0"), file)
+        ' A title row, then a row for each registered entry, its name first.
+        Dim rows As String() = IO.File.ReadAllLines(file, System.Text.Encoding.Default)
+        Assert.Equal({"Sales", "Support", "Accounts"}, rows.Skip(1).Select(Function(r) r.Split(ControlChars.Tab)(0)))
     End Sub
 
 End Class
