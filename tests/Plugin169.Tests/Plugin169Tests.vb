@@ -266,4 +266,15 @@ Public Class Plugin169Tests
         Assert.Equal({"Sales", "Support", "Accounts"}, rows.Skip(1).Select(Function(r) r.Split(ControlChars.Tab)(0)))
     End Sub
 
+    <Fact>
+    Public Sub TracksImportedFromATabTextFileInTheWindow()
+        Dim view As FDeviceView = Open(NewPlugin())
+        ShowFunction(view, CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
+        Dim file As String = Path.Combine(m_Folder, "tracks.txt")
+        IO.File.WriteAllText(file, "Sales" & vbTab & "1111" & vbCrLf & "Service" & vbTab & "2222" & vbCrLf)
+
+        Importing(Sub() ClickMenu(view, "MenuItem_0_3_0"), file)
+        Assert.Equal({"Office", "Lab", "Sales", "Service"}, TrackNames(view).Where(Function(n) n <> ""))
+    End Sub
+
 End Class

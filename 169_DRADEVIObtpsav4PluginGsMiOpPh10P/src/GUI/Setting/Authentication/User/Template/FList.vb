@@ -39,7 +39,8 @@ Namespace GUI.Setting.Authentication.User.Template
         End Property
 
         Private Sub btnOK_Acs_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK_Acs.Click
-            If lstTemplate.SelectedIndices.Count = 1 Then Me.DialogResult = DialogResult.OK
+            ' With no template listed, OK closes the list without one (as Cancel does).
+            Me.DialogResult = If(lstTemplate.SelectedIndices.Count = 1, DialogResult.OK, DialogResult.Cancel)
         End Sub
 
     End Class
