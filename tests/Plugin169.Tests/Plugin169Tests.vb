@@ -277,4 +277,16 @@ Public Class Plugin169Tests
         Assert.Equal({"Office", "Lab", "Sales", "Service"}, TrackNames(view).Where(Function(n) n <> ""))
     End Sub
 
+    <Fact>
+    Public Sub UsersImportedFromATabTextFileInTheWindow()
+        Dim view As FDeviceView = Open(NewPlugin())
+        ShowFunction(view, CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Dim file As String = Path.Combine(m_Folder, "users.txt")
+        IO.File.WriteAllText(file, "carol" & vbTab & "pass1" & vbTab & "carol@example.com" & vbCrLf)
+
+        Importing(Sub() ClickMenu(view, "MenuItem_0_3_0"), file)
+        Dim carol As CUserInfo = Assert.Single(view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo), Function(u) u.AuthUserSetting.UserName = "carol")
+        Assert.Equal("carol@example.com", carol.AuthUserSetting.Address)
+    End Sub
+
 End Class
