@@ -13,7 +13,7 @@ Namespace GUI.MdiChild.AuthSetting
 
         Friend ToolTip1 As New ToolTip
         Friend pnlTitle As New Panel With {.Name = "pnlTitle", .Dock = DockStyle.Top, .Height = 28}
-        Friend lblTitle As New Label With {.Name = "lblTitle", .Left = 8, .Top = 6, .AutoSize = True}
+        Friend lblTitleTrack As New Label With {.Name = "lblTitleTrack", .Left = 8, .Top = 6, .AutoSize = True}
         Friend lblTrackItemCount As New Label With {.Name = "lblTrackItemCount", .Left = 300, .Top = 6, .AutoSize = True}
         Friend WithEvents lstTrack As New ListView With {.Name = "lstTrack", .Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True, .HideSelection = False}
         Friend pnlButton As New Panel With {.Name = "pnlButton", .Dock = DockStyle.Bottom, .Height = 36}
@@ -23,7 +23,7 @@ Namespace GUI.MdiChild.AuthSetting
 
         Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As DataObjectV67.CDevice, ByVal _ParameterInfo As CParameterInfo)
             MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)
-            pnlTitle.Controls.AddRange(New Control() {lblTitle, lblTrackItemCount})
+            pnlTitle.Controls.AddRange(New Control() {lblTitleTrack, lblTrackItemCount})
             pnlButton.Controls.AddRange(New Control() {btnAdd_AcsD, btnEdit_AcsD, btnDelete_Acs})
             Me.Controls.AddRange(New Control() {lstTrack, pnlTitle, pnlButton})
             CFormUtility.SetControlStyle(Me, ToolTip1)

@@ -12,7 +12,7 @@ Namespace GUI.MdiChild.AuthSetting
 
         Friend ToolTip1 As New ToolTip
         Friend pnlTitle As New Panel With {.Name = "pnlTitle", .Dock = DockStyle.Top, .Height = 28}
-        Friend lblTitle As New Label With {.Name = "lblTitle", .Left = 8, .Top = 6, .AutoSize = True}
+        Friend lblTitleUser As New Label With {.Name = "lblTitleUser", .Left = 8, .Top = 6, .AutoSize = True}
         Friend lblUserItemCount As New Label With {.Name = "lblUserItemCount", .Left = 300, .Top = 6, .AutoSize = True}
         Friend WithEvents lstUser As New ListView With {.Name = "lstUser", .Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True, .HideSelection = False}
         Friend pnlButton As New Panel With {.Name = "pnlButton", .Dock = DockStyle.Bottom, .Height = 36}
@@ -22,7 +22,7 @@ Namespace GUI.MdiChild.AuthSetting
 
         Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As DataObjectV67.CDevice, ByVal _ParameterInfo As CParameterInfo)
             MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)
-            pnlTitle.Controls.AddRange(New Control() {lblTitle, lblUserItemCount})
+            pnlTitle.Controls.AddRange(New Control() {lblTitleUser, lblUserItemCount})
             pnlButton.Controls.AddRange(New Control() {btnAdd_AcsD, btnEdit_AcsD, btnDelete_Acs})
             Me.Controls.AddRange(New Control() {lstUser, pnlTitle, pnlButton})
             CFormUtility.SetControlStyle(Me, ToolTip1)
