@@ -144,6 +144,36 @@ Namespace AdminSetting.Permanent
             End Select
         End Function
 
+        ''' <summary>
+        ''' The card kinds of the later data objects' AuthDataTypeEnum, then the kinds that bulk
+        ''' maintenance (004) names: TypeA, IC2 (a card of another kind), error_ (no kind chosen),
+        ''' and its other names of None, FcfGeneral, FcfCampus and ExtraCardType.
+        ''' </summary>
+        Public Enum AuthDataTypeEnum
+            Biometric
+            Felica
+            Mifare
+            None
+            Hid
+            MifarePid
+            LegicPid
+            Ssfc
+            FcfGeneral
+            FcfCampus
+            HidIClass
+            Multiple
+            FelicaPrivate
+            Android
+            ExtraCardType
+            TypeA
+            IC2
+            error_
+            NoUse = None
+            Fcf_Gen = FcfGeneral
+            Fcf_Cam = FcfCampus
+            OtherIc = ExtraCardType
+        End Enum
+
 #Region "XXXDeviceAuthMethod"
         Public Const DeviceAuthMethod_CardAuth As String = "CardAuth"
         Public Const DeviceAuthMethod_BiometricAuth As String = "BiometricAuth"

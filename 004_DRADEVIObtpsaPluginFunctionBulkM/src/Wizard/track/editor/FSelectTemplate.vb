@@ -69,7 +69,7 @@ Public Class FSelectTemplate
     Private m_TrackInfo As DataObjectV30B.Device.UserAuth.CTrackInfo
     Private m_SortColumn As Integer
 
-    Private m_ListViewControl As Library.GUI.ListViewLibrary.CListViewControl
+    Private m_ListViewControl As v2.Library.GUI.ListViewLibrary.CListViewControl
 
     Public Sub loadTemplate()
         m_Template = Plugin.InterfaceDefine.Template.CTemplate.CreateInstance(TemplateFileName)

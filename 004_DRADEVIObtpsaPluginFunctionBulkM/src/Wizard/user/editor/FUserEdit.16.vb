@@ -24,7 +24,7 @@ Partial Public Class FUserEdit
     ''' <summary>
     ''' Numbering starts at 1, so 0 matches no member.
     ''' </summary>
-    Private Enum FunctionLimitGridDataTypeEnum As Integer
+    Friend Enum FunctionLimitGridDataTypeEnum As Integer
         Type_NONE = 1
         Type_EnableDisable
         Type_ColorAndBlack

@@ -199,26 +199,6 @@ Namespace Wizard.user.editor
         Public m_DigitsStatus As CUtil.e_DigitsStatus = CUtil.e_DigitsStatus.DIGITS_EIGHT_ALL
 #End Region
 
-#Region " Declare Element "
-
-        ''' <summary>
-        ''' NONE is -1 so that the real plugins count up from 0 without a gap: TypeAPluginB is 1,
-        ''' TypeAPluginC is 2 and TypeAPluginD is 3.
-        ''' </summary>
-        Enum TypeAPlugin
-            NONE = -1
-            'TypeAプラグイン(usrEditorTypeAファイル)を使用する
-            TypeAPluginA = 0
-            'TypeAプラグイン(usrEditorTypeAMIFAREClassicファイル)を使用する
-            TypeAPluginB
-            'TypeAプラグイン(usrEditorTypeAFelicaファイル)を使用する
-            TypeAPluginC
-            'TypeAプラグイン(usrEditorTypeAMIFAREUltralightCファイル)を使用する
-            TypeAPluginD
-        End Enum
-
-#End Region
-
         ''' <summary>
         ''' Runs once, before the first use of the class, so the lookup tables are shared by every
         ''' dialog instance. Indexes start at 2 and skip 8, so positions 0, 1 and 8 get no tag from

@@ -233,17 +233,6 @@ Namespace Wizard.user.editor
         Private m_TrackinfoList As CTrackInfoCollection
 
         '[E004]
-        'Add start 20110622 ユーザーID20.Length対応
-        Const RESX_STRINGv5 As String = "([\x20-\x21]|[\x23-\x7e]" & _
-                                        "|[\xA1-\xFF]|[\u00A1-\u00FF]|[\u0100-\u0107]|[\u010C-\u0113]|[\u0116-\u011B]|[\u011E-\u011F]" & _
-                                                    "|[\u0122-\u0123]|[\u0128-\u012B]|[\u012E-\u0131]" & _
-                                                    "|[\u0136-\u013E]|[\u0141-\u0148]|[\u014A-\u014D]|[\u0150-\u0151]" & _
-                                                    "|[\u0154-\u015B]|[\u015E-\u016B]|[\u016E-\u0173]|[\u0179-\u017E]" & _
-                                                    "|[\u02C7]|[\u02D8-\u02D9]|[\u02DB]|[\u02DD]" & _
-                                                    "|[\u037A]|[\u0384-\u0386]|[\u0388-\u038A]|[\u038C]|[\u038E-\u03CE]" & _
-                                                    "|[\u0401-\u045F]|[\u2015]|[\u2018-\u2019]|[\u20AC]|[\u20AF]|[\u2116])*"
-        'Add end 20110622 ユーザーID20.Length対応
-        '[E004]
         '文字種・文字数制限 SR-20110705-6748 20110811
         Private Const UserMaxLengthV3 As Integer = 64 '8バイトSJIS
         Private Const UserMaxLengthV4 As Integer = 64
