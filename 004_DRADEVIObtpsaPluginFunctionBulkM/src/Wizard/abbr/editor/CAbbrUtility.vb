@@ -22,28 +22,28 @@ Namespace Wizard.abbr.editor
             ' The kana groups appear only for the Japan market and come before the Latin groups,
             ' so item positions differ by market. Select items by value rather than by index.
             If isMarketAreaJapan Then
-                SearchKeyList.Add(New Library.Combo.CComboBoxListItem("Aa", CResourceUtility.getResource("SearchKey_Aa")))
-                SearchKeyList.Add(New Library.Combo.CComboBoxListItem("Ka", CResourceUtility.getResource("SearchKey_Ka")))
-                SearchKeyList.Add(New Library.Combo.CComboBoxListItem("Sa", CResourceUtility.getResource("SearchKey_Sa")))
-                SearchKeyList.Add(New Library.Combo.CComboBoxListItem("Ta", CResourceUtility.getResource("SearchKey_Ta")))
-                SearchKeyList.Add(New Library.Combo.CComboBoxListItem("Na", CResourceUtility.getResource("SearchKey_Na")))
-                SearchKeyList.Add(New Library.Combo.CComboBoxListItem("Ha", CResourceUtility.getResource("SearchKey_Ha")))
-                SearchKeyList.Add(New Library.Combo.CComboBoxListItem("Ma", CResourceUtility.getResource("SearchKey_Ma")))
-                SearchKeyList.Add(New Library.Combo.CComboBoxListItem("Ya", CResourceUtility.getResource("SearchKey_Ya")))
-                SearchKeyList.Add(New Library.Combo.CComboBoxListItem("RaWa", CResourceUtility.getResource("SearchKey_RaWa")))
+                SearchKeyList.Add(New v2.Library.Combo.CComboBoxListItem("Aa", CResourceUtility.getResource("SearchKey_Aa")))
+                SearchKeyList.Add(New v2.Library.Combo.CComboBoxListItem("Ka", CResourceUtility.getResource("SearchKey_Ka")))
+                SearchKeyList.Add(New v2.Library.Combo.CComboBoxListItem("Sa", CResourceUtility.getResource("SearchKey_Sa")))
+                SearchKeyList.Add(New v2.Library.Combo.CComboBoxListItem("Ta", CResourceUtility.getResource("SearchKey_Ta")))
+                SearchKeyList.Add(New v2.Library.Combo.CComboBoxListItem("Na", CResourceUtility.getResource("SearchKey_Na")))
+                SearchKeyList.Add(New v2.Library.Combo.CComboBoxListItem("Ha", CResourceUtility.getResource("SearchKey_Ha")))
+                SearchKeyList.Add(New v2.Library.Combo.CComboBoxListItem("Ma", CResourceUtility.getResource("SearchKey_Ma")))
+                SearchKeyList.Add(New v2.Library.Combo.CComboBoxListItem("Ya", CResourceUtility.getResource("SearchKey_Ya")))
+                SearchKeyList.Add(New v2.Library.Combo.CComboBoxListItem("RaWa", CResourceUtility.getResource("SearchKey_RaWa")))
             End If
             ' The Latin groups follow telephone keypad letters, so each entry covers three or four
             ' letters.
-            SearchKeyList.Add(New Library.Combo.CComboBoxListItem("Abc", CResourceUtility.getResource("SearchKey_Abc")))
-            SearchKeyList.Add(New Library.Combo.CComboBoxListItem("Def", CResourceUtility.getResource("SearchKey_Def")))
-            SearchKeyList.Add(New Library.Combo.CComboBoxListItem("Ghi", CResourceUtility.getResource("SearchKey_Ghi")))
-            SearchKeyList.Add(New Library.Combo.CComboBoxListItem("Jkl", CResourceUtility.getResource("SearchKey_Jkl")))
-            SearchKeyList.Add(New Library.Combo.CComboBoxListItem("Mno", CResourceUtility.getResource("SearchKey_Mno")))
-            SearchKeyList.Add(New Library.Combo.CComboBoxListItem("Pqrs", CResourceUtility.getResource("SearchKey_Prqs")))
-            SearchKeyList.Add(New Library.Combo.CComboBoxListItem("Tuv", CResourceUtility.getResource("SearchKey_Tuv")))
-            SearchKeyList.Add(New Library.Combo.CComboBoxListItem("Wxyz", CResourceUtility.getResource("SearchKey_Wxyz")))
+            SearchKeyList.Add(New v2.Library.Combo.CComboBoxListItem("Abc", CResourceUtility.getResource("SearchKey_Abc")))
+            SearchKeyList.Add(New v2.Library.Combo.CComboBoxListItem("Def", CResourceUtility.getResource("SearchKey_Def")))
+            SearchKeyList.Add(New v2.Library.Combo.CComboBoxListItem("Ghi", CResourceUtility.getResource("SearchKey_Ghi")))
+            SearchKeyList.Add(New v2.Library.Combo.CComboBoxListItem("Jkl", CResourceUtility.getResource("SearchKey_Jkl")))
+            SearchKeyList.Add(New v2.Library.Combo.CComboBoxListItem("Mno", CResourceUtility.getResource("SearchKey_Mno")))
+            SearchKeyList.Add(New v2.Library.Combo.CComboBoxListItem("Pqrs", CResourceUtility.getResource("SearchKey_Prqs")))
+            SearchKeyList.Add(New v2.Library.Combo.CComboBoxListItem("Tuv", CResourceUtility.getResource("SearchKey_Tuv")))
+            SearchKeyList.Add(New v2.Library.Combo.CComboBoxListItem("Wxyz", CResourceUtility.getResource("SearchKey_Wxyz")))
             ' "Other" closes the list in both markets.
-            SearchKeyList.Add(New Library.Combo.CComboBoxListItem("Other", CResourceUtility.getResource("SearchKey_JpOther")))
+            SearchKeyList.Add(New v2.Library.Combo.CComboBoxListItem("Other", CResourceUtility.getResource("SearchKey_JpOther")))
             targetCombo.DataSource = SearchKeyList
             ' These strings must match the property names on CComboBoxListItem, or the binding
             ' cannot find the text and value.
@@ -59,8 +59,8 @@ Namespace Wizard.abbr.editor
         Public Shared Sub SetLanguageDataSource(ByVal targetCombo As ComboBox)
             Dim list As New ArrayList
             ' "Other" comes first, so it is the item shown right after binding.
-            list.Add(New Library.Combo.CComboBoxListItem("Other", CResourceUtility.getResource("Language_Other")))
-            list.Add(New Library.Combo.CComboBoxListItem("Zh_Cn", CResourceUtility.getResource("Language_Chinise")))
+            list.Add(New v2.Library.Combo.CComboBoxListItem("Other", CResourceUtility.getResource("Language_Other")))
+            list.Add(New v2.Library.Combo.CComboBoxListItem("Zh_Cn", CResourceUtility.getResource("Language_Chinise")))
             targetCombo.DataSource = list
             targetCombo.DisplayMember = "DisplayMember"
             targetCombo.ValueMember = "ValueMember"
@@ -76,11 +76,11 @@ Namespace Wizard.abbr.editor
             With list
                 ' "LineNotUsed" comes first, so a freshly bound combo starts with no line
                 ' assigned.
-                .Add(New Library.Combo.CComboBoxListItem("LineNotUsed", CResourceUtility.getResource("IPFaxT38_LineSetting_LineNotUsed")))
-                .Add(New Library.Combo.CComboBoxListItem("Line1", CResourceUtility.getResource("IPFaxT38_LineSetting_Line1")))
-                .Add(New Library.Combo.CComboBoxListItem("Line2", CResourceUtility.getResource("IPFaxT38_LineSetting_Line2")))
-                .Add(New Library.Combo.CComboBoxListItem("Line3", CResourceUtility.getResource("IPFaxT38_LineSetting_Line3")))
-                .Add(New Library.Combo.CComboBoxListItem("Line4", CResourceUtility.getResource("IPFaxT38_LineSetting_Line4")))
+                .Add(New v2.Library.Combo.CComboBoxListItem("LineNotUsed", CResourceUtility.getResource("IPFaxT38_LineSetting_LineNotUsed")))
+                .Add(New v2.Library.Combo.CComboBoxListItem("Line1", CResourceUtility.getResource("IPFaxT38_LineSetting_Line1")))
+                .Add(New v2.Library.Combo.CComboBoxListItem("Line2", CResourceUtility.getResource("IPFaxT38_LineSetting_Line2")))
+                .Add(New v2.Library.Combo.CComboBoxListItem("Line3", CResourceUtility.getResource("IPFaxT38_LineSetting_Line3")))
+                .Add(New v2.Library.Combo.CComboBoxListItem("Line4", CResourceUtility.getResource("IPFaxT38_LineSetting_Line4")))
             End With
             targetCombo.DataSource = list
             targetCombo.DisplayMember = "DisplayMember"
@@ -96,8 +96,8 @@ Namespace Wizard.abbr.editor
             Dim cmbList As New ArrayList
             With cmbList
                 ' UDP comes first and so is the initial choice.
-                .Add(New Library.Combo.CComboBoxListItem("UDP", CResourceUtility.getResource("IPFaxT38_ConnectionMode_UDP")))
-                .Add(New Library.Combo.CComboBoxListItem("TCP", CResourceUtility.getResource("IPFaxT38_ConnectionMode_TCP")))
+                .Add(New v2.Library.Combo.CComboBoxListItem("UDP", CResourceUtility.getResource("IPFaxT38_ConnectionMode_UDP")))
+                .Add(New v2.Library.Combo.CComboBoxListItem("TCP", CResourceUtility.getResource("IPFaxT38_ConnectionMode_TCP")))
             End With
             targetCombo.DataSource = cmbList
             targetCombo.DisplayMember = "DisplayMember"
