@@ -102,16 +102,13 @@ Namespace DataConvert
             Select Case v30Data.WhatIsMySendMode
                 Case v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.Email
                     v30B_record.SendConfiguration.AddressInfo.EmailMode.ToInfo = v30Data.SendConfiguration.AddressInfo.EmailMode.ToInfo
-                ' USER, Box and Template destinations all keep their target in BoxMode, so they
-                ' share one copy.
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.USER, _
-                     v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.Box, _
-                     v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.Template
+                ' A box destination keeps its target in BoxMode (the V3.0 and V3.2 send modes name no user or template box).
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.Box
                     v30B_record.SendConfiguration.AddressInfo.BoxMode.BoxID = v30Data.SendConfiguration.AddressInfo.BoxMode.BoxID
                     v30B_record.SendConfiguration.AddressInfo.BoxMode.Name = v30Data.SendConfiguration.AddressInfo.BoxMode.Name
                 Case v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.Fax
                     v30B_record.SendConfiguration.AddressInfo.FaxMode.PhoneNumber = v30Data.SendConfiguration.AddressInfo.FaxMode.PhoneNumber
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.Ftpserver
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.Ftp
                     v30B_record.SendConfiguration.AddressInfo.FtpServerMode.Address = v30Data.SendConfiguration.AddressInfo.FtpServerMode.Address
                     v30B_record.SendConfiguration.AddressInfo.FtpServerMode.Anonymous = v30Data.SendConfiguration.AddressInfo.FtpServerMode.Anonymous
                     v30B_record.SendConfiguration.AddressInfo.FtpServerMode.Folder = v30Data.SendConfiguration.AddressInfo.FtpServerMode.Folder
@@ -146,7 +143,7 @@ Namespace DataConvert
                 Case v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.SipFax
                     v30B_record.SendConfiguration.AddressInfo.SipFaxMode.PhoneNumber = v30Data.SendConfiguration.AddressInfo.SipFaxMode.PhoneNumber
                     v30B_record.FaxConfiguration.NetworkFaxMode.Model = v30Data.FaxConfiguration.NetworkFaxMode.Model
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.Smbserver
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.Smb
                     v30B_record.SendConfiguration.AddressInfo.SmbMode.Folder = v30Data.SendConfiguration.AddressInfo.SmbMode.Folder
                     v30B_record.SendConfiguration.AddressInfo.SmbMode.Host = v30Data.SendConfiguration.AddressInfo.SmbMode.Host
                     v30B_record.SendConfiguration.AddressInfo.SmbMode.Password = v30Data.SendConfiguration.AddressInfo.SmbMode.Password
@@ -201,14 +198,12 @@ Namespace DataConvert
             Select Case v32Data.WhatIsMySendMode
                 Case v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.Email
                     v30B_record.SendConfiguration.AddressInfo.EmailMode.ToInfo = v32Data.SendConfiguration.AddressInfo.EmailMode.ToInfo
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.USER, _
-                     v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.Box, _
-                     v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.Template
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.Box
                     v30B_record.SendConfiguration.AddressInfo.BoxMode.BoxID = v32Data.SendConfiguration.AddressInfo.BoxMode.BoxID
                     v30B_record.SendConfiguration.AddressInfo.BoxMode.Name = v32Data.SendConfiguration.AddressInfo.BoxMode.Name
                 Case v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.Fax
                     v30B_record.SendConfiguration.AddressInfo.FaxMode.PhoneNumber = v32Data.SendConfiguration.AddressInfo.FaxMode.PhoneNumber
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.Ftpserver
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.Ftp
                     v30B_record.SendConfiguration.AddressInfo.FtpServerMode.Address = v32Data.SendConfiguration.AddressInfo.FtpServerMode.Address
                     v30B_record.SendConfiguration.AddressInfo.FtpServerMode.Anonymous = v32Data.SendConfiguration.AddressInfo.FtpServerMode.Anonymous
                     v30B_record.SendConfiguration.AddressInfo.FtpServerMode.Folder = v32Data.SendConfiguration.AddressInfo.FtpServerMode.Folder
@@ -239,7 +234,7 @@ Namespace DataConvert
                 Case v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.SipFax
                     v30B_record.SendConfiguration.AddressInfo.SipFaxMode.PhoneNumber = v32Data.SendConfiguration.AddressInfo.SipFaxMode.PhoneNumber
                     v30B_record.FaxConfiguration.NetworkFaxMode.Model = v32Data.FaxConfiguration.NetworkFaxMode.Model
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.Smbserver
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.Smb
                     v30B_record.SendConfiguration.AddressInfo.SmbMode.Folder = v32Data.SendConfiguration.AddressInfo.SmbMode.Folder
                     v30B_record.SendConfiguration.AddressInfo.SmbMode.Host = v32Data.SendConfiguration.AddressInfo.SmbMode.Host
                     v30B_record.SendConfiguration.AddressInfo.SmbMode.Password = v32Data.SendConfiguration.AddressInfo.SmbMode.Password

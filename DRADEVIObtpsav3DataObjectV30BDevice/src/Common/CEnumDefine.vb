@@ -68,6 +68,36 @@ Namespace Common
     			CollectedForDiff
     			CERT_AUTOADD
     			CERT_AUTODELETE
+    			' The states bulk maintenance (004) gives its users, tracks and address entries and their card data
+    			Add
+    			APPEND_ERROR
+    			Change
+    			CopyAppend
+    			Create
+    			DplicateInvalidAppend
+    			Edit
+    			EditAfterImport
+    			Exist
+    			Insert
+    			InvalidAppend
+    			MODIFY_ERROR
+    			Multiple
+    			NO_EDIT
+    			NewOrForceUpdate
+    			New_Regist
+    			NoChange
+    			NoData
+    			No_Entry
+    			Normal
+    			NotUse
+    			OriginalDevice
+    			PartlyUpdate
+    			Replace
+    			Unchanged
+    			Wizard_Deleted
+    			Wizard_Initialized
+    			Wizard_Updated
+    			e_Editing
     		End Enum
 
     		''' <summary>

@@ -21,9 +21,9 @@ Namespace Wizard.abbr
 
 #Region "Property"
         'アクリル用
-        Private mySendMode As CEnumDefine.SendModeType = CEnumDefine.SendModeType.SENDMODE_FAX
+        Private mySendMode As CEnumDefine.SendModeType = CEnumDefine.SendModeType.Fax
         'アクリル用
-        Private myDeviceType As CEnumDefine.TargetModelType = CEnumDefine.TargetModelType.DEVICE_MONO
+        Private myDeviceType As CEnumDefine.TargetModelType = CEnumDefine.TargetModelType.Monochrome
 
         ''' <summary>
         ''' Set before the dialog is shown, since the radios are filled from it only on Load.
@@ -58,7 +58,7 @@ Namespace Wizard.abbr
         Private Sub updateDisplay()
             'アクリル用
             Select Case mySendMode
-                Case CEnumDefine.SendModeType.SENDMODE_FAX
+                Case CEnumDefine.SendModeType.Fax
                     rdoFax_Acs.Checked = True
                 ' Any send mode other than regular fax is shown as network fax.
                 Case Else
@@ -66,7 +66,7 @@ Namespace Wizard.abbr
             End Select
 
             Select Case myDeviceType
-                Case CEnumDefine.TargetModelType.DEVICE_COLOR
+                Case CEnumDefine.TargetModelType.Color
                     rdoDeviceTypeColor_Acs.Checked = True
                 ' Any device type other than colour is shown as mono.
                 Case Else
@@ -109,14 +109,14 @@ Namespace Wizard.abbr
         'アクリル用
         Private Sub updateData()
             If rdoFax_Acs.Checked Then
-                mySendMode = CEnumDefine.SendModeType.SENDMODE_FAX
+                mySendMode = CEnumDefine.SendModeType.Fax
             Else
-                mySendMode = CEnumDefine.SendModeType.SENDMODE_SIP_FAX
+                mySendMode = CEnumDefine.SendModeType.SipFax
             End If
             If rdoDeviceTypeColor_Acs.Checked Then
-                myDeviceType = CEnumDefine.TargetModelType.DEVICE_COLOR
+                myDeviceType = CEnumDefine.TargetModelType.Color
             Else
-                myDeviceType = CEnumDefine.TargetModelType.DEVICE_MONO
+                myDeviceType = CEnumDefine.TargetModelType.Monochrome
             End If
         End Sub
 

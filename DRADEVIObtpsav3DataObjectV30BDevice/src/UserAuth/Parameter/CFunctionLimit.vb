@@ -103,6 +103,7 @@ Namespace UserAuth.Parameter
                 .EnableBox = EnableBox
                 .EnableOther = EnableOther
             End With
+            copyLaterFunctions(retObj)
 
             Return retObj
         End Function
@@ -248,5 +249,122 @@ Namespace UserAuth.Parameter
 
             End Set
         End Property
+
+#Region "Later functions (bulk maintenance, 004)"
+        ''' <summary>
+        ''' The functions that bulk maintenance (004) edits beside the seven above: text values as the
+        ''' device gives them (Nothing, not written, until set). The *2 flags hold the colour
+        ''' choice of a function (e.g. All, BlackOnly, Off); the others "True"/"False" like the seven.
+        ''' </summary>
+        Public Property EnableScanToUsb() As String
+        Public Property EnableAddressManualInput() As String
+        Public Property EnableMobilePrint() As String
+        Public Property EnableWebBrowser() As String
+        Public Property EnableAuthDevice() As String
+        Public Property EnableUsbRead() As String
+        Public Property EnableFileUpload() As String
+        Public Property EnableFileDownload() As String
+        Public Property EnablePrint2() As String
+        Public Property EnablePrintSend2() As String
+        Public Property EnableScan2() As String
+        Public Property EnableCopy2() As String
+        Public Property EnableFaxSend2() As String
+
+        <System.Xml.Serialization.XmlIgnore()> _
+        Public Property IsEnableScanToUsb() As Boolean
+            Get
+                Return isTrue(EnableScanToUsb)
+            End Get
+            Set(ByVal value As Boolean)
+                EnableScanToUsb = CStr(value)
+            End Set
+        End Property
+        <System.Xml.Serialization.XmlIgnore()> _
+        Public Property IsEnableAddressManualInput() As Boolean
+            Get
+                Return isTrue(EnableAddressManualInput)
+            End Get
+            Set(ByVal value As Boolean)
+                EnableAddressManualInput = CStr(value)
+            End Set
+        End Property
+        <System.Xml.Serialization.XmlIgnore()> _
+        Public Property IsEnableMobilePrint() As Boolean
+            Get
+                Return isTrue(EnableMobilePrint)
+            End Get
+            Set(ByVal value As Boolean)
+                EnableMobilePrint = CStr(value)
+            End Set
+        End Property
+        <System.Xml.Serialization.XmlIgnore()> _
+        Public Property IsEnableWebBrowser() As Boolean
+            Get
+                Return isTrue(EnableWebBrowser)
+            End Get
+            Set(ByVal value As Boolean)
+                EnableWebBrowser = CStr(value)
+            End Set
+        End Property
+        <System.Xml.Serialization.XmlIgnore()> _
+        Public Property IsEnableAuthDevice() As Boolean
+            Get
+                Return isTrue(EnableAuthDevice)
+            End Get
+            Set(ByVal value As Boolean)
+                EnableAuthDevice = CStr(value)
+            End Set
+        End Property
+        <System.Xml.Serialization.XmlIgnore()> _
+        Public Property IsEnableUsbRead() As Boolean
+            Get
+                Return isTrue(EnableUsbRead)
+            End Get
+            Set(ByVal value As Boolean)
+                EnableUsbRead = CStr(value)
+            End Set
+        End Property
+        <System.Xml.Serialization.XmlIgnore()> _
+        Public Property IsEnableFileUpload() As Boolean
+            Get
+                Return isTrue(EnableFileUpload)
+            End Get
+            Set(ByVal value As Boolean)
+                EnableFileUpload = CStr(value)
+            End Set
+        End Property
+        <System.Xml.Serialization.XmlIgnore()> _
+        Public Property IsEnableFileDownload() As Boolean
+            Get
+                Return isTrue(EnableFileDownload)
+            End Get
+            Set(ByVal value As Boolean)
+                EnableFileDownload = CStr(value)
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' "True" (any case) and the device's "On" read as allowed.
+        ''' </summary>
+        Private Shared Function isTrue(ByVal value As String) As Boolean
+            Return String.Equals(value, CStr(True), StringComparison.OrdinalIgnoreCase) OrElse value = "On"
+        End Function
+
+        Private Sub copyLaterFunctions(ByVal target As CFunctionLimit)
+            target.EnableScanToUsb = EnableScanToUsb
+            target.EnableAddressManualInput = EnableAddressManualInput
+            target.EnableMobilePrint = EnableMobilePrint
+            target.EnableWebBrowser = EnableWebBrowser
+            target.EnableAuthDevice = EnableAuthDevice
+            target.EnableUsbRead = EnableUsbRead
+            target.EnableFileUpload = EnableFileUpload
+            target.EnableFileDownload = EnableFileDownload
+            target.EnablePrint2 = EnablePrint2
+            target.EnablePrintSend2 = EnablePrintSend2
+            target.EnableScan2 = EnableScan2
+            target.EnableCopy2 = EnableCopy2
+            target.EnableFaxSend2 = EnableFaxSend2
+        End Sub
+#End Region
     End Class
 End Namespace

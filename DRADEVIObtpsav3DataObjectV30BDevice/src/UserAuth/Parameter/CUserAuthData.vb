@@ -324,6 +324,10 @@ Namespace UserAuth.Parameter
                     Return AuthDataTypeEnum.FcfGeneral
                 ElseIf IsFcfCampus() Then
                     Return AuthDataTypeEnum.FcfCampus
+                ElseIf IsFelicaPrivate() Then
+                    Return AuthDataTypeEnum.FelicaPrivate
+                ElseIf IsHidiClass() Then
+                    Return AuthDataTypeEnum.HidiClass
                 Else
                     Return AuthDataTypeEnum.None
                 End If
@@ -360,6 +364,12 @@ Namespace UserAuth.Parameter
                     Case AuthDataTypeEnum.FcfCampus
                         Me.DeviceAuthMethod = CUserAuthData.METHOD_CARD
                         Me.CardType = CUserAuthData.CARD_FCFCAMPUS
+                    Case AuthDataTypeEnum.FelicaPrivate
+                        Me.DeviceAuthMethod = CUserAuthData.METHOD_CARD
+                        Me.CardType = CUserAuthData.CARD_FELICAPRIVATE
+                    Case AuthDataTypeEnum.HidiClass
+                        Me.DeviceAuthMethod = CUserAuthData.METHOD_CARD
+                        Me.CardType = CUserAuthData.CARD_HIDICLASS
                     Case AuthDataTypeEnum.None
                         Me.DeviceAuthMethod = ""
                         Me.CardType = ""
@@ -387,6 +397,19 @@ Namespace UserAuth.Parameter
             Ssfc
             FcfGeneral
             FcfCampus
+            FelicaPrivate
+            HidiClass
+            Multiple
+            Android
+            ExtraCard
+            IC
+            ' The names bulk maintenance (004) also gives FcfGeneral, FcfCampus, Ssfc, MifarePid and LegicPid
+            Fcf = FcfGeneral
+            Cam = FcfCampus
+            FCF_CAM = FcfCampus
+            SSFC1131 = Ssfc
+            MIFARE_ID = MifarePid
+            LEGIC_ID = LegicPid
         End Enum
 
         Public Function IsBiometric() As Boolean
@@ -523,6 +546,65 @@ Namespace UserAuth.Parameter
         End Function
 
     #End Region
+
+#Region "Bulk maintenance (004)"
+        ''' <summary>
+        ''' The card and biometric data that bulk maintenance (004) keeps per kind, and whether each
+        ''' is to be written (NotUse: nothing to write); not serialized, like the payloads above.
+        ''' </summary>
+        <XmlIgnore()> Public Property AuthDataAndroid() As String
+        <XmlIgnore()> Public Property AuthDataBio2() As String
+        <XmlIgnore()> Public Property AuthDataBioMatch2() As String
+        <XmlIgnore()> Public Property AuthDataFcf() As String
+        <XmlIgnore()> Public Property AuthDataFcfCam() As String
+        <XmlIgnore()> Public Property AuthDataFelicaPrivate() As String
+        <XmlIgnore()> Public Property AuthDataHid() As String
+        <XmlIgnore()> Public Property AuthDataHidiClass() As String
+        <XmlIgnore()> Public Property AuthDataMultiple() As String
+        <XmlIgnore()> Public Property AuthDataOther() As String
+        ''' <summary>The biometric reader of the template (Au101, Au102).</summary>
+        <XmlIgnore()> Public Property BiometricAuthDeviceType() As String
+        <XmlIgnore()> Public Property AndroidEditFlag() As Common.CEnumDefine.EEditFlag = Common.CEnumDefine.EEditFlag.NotUse
+        <XmlIgnore()> Public Property BioEditFlag() As Common.CEnumDefine.EEditFlag = Common.CEnumDefine.EEditFlag.NotUse
+        <XmlIgnore()> Public Property BioEditFlag2() As Common.CEnumDefine.EEditFlag = Common.CEnumDefine.EEditFlag.NotUse
+        <XmlIgnore()> Public Property ExtraCardEditFlag() As Common.CEnumDefine.EEditFlag = Common.CEnumDefine.EEditFlag.NotUse
+        <XmlIgnore()> Public Property Fcf_CamEditFlag() As Common.CEnumDefine.EEditFlag = Common.CEnumDefine.EEditFlag.NotUse
+        <XmlIgnore()> Public Property Fcf_GenEditFlag() As Common.CEnumDefine.EEditFlag = Common.CEnumDefine.EEditFlag.NotUse
+        <XmlIgnore()> Public Property FelicaEditFlag() As Common.CEnumDefine.EEditFlag = Common.CEnumDefine.EEditFlag.NotUse
+        <XmlIgnore()> Public Property FelicaPrivateEditFlag() As Common.CEnumDefine.EEditFlag = Common.CEnumDefine.EEditFlag.NotUse
+        <XmlIgnore()> Public Property HidEditFlag() As Common.CEnumDefine.EEditFlag = Common.CEnumDefine.EEditFlag.NotUse
+        <XmlIgnore()> Public Property HidiClassEditFlag() As Common.CEnumDefine.EEditFlag = Common.CEnumDefine.EEditFlag.NotUse
+        <XmlIgnore()> Public Property LegicPidEditFlag() As Common.CEnumDefine.EEditFlag = Common.CEnumDefine.EEditFlag.NotUse
+        <XmlIgnore()> Public Property MifareEditFlag() As Common.CEnumDefine.EEditFlag = Common.CEnumDefine.EEditFlag.NotUse
+        <XmlIgnore()> Public Property MifarePidEditFlag() As Common.CEnumDefine.EEditFlag = Common.CEnumDefine.EEditFlag.NotUse
+        <XmlIgnore()> Public Property MultipleEditFlag() As Common.CEnumDefine.EEditFlag = Common.CEnumDefine.EEditFlag.NotUse
+        <XmlIgnore()> Public Property OtherIcEditFlag() As Common.CEnumDefine.EEditFlag = Common.CEnumDefine.EEditFlag.NotUse
+        <XmlIgnore()> Public Property SsfcEditFlag() As Common.CEnumDefine.EEditFlag = Common.CEnumDefine.EEditFlag.NotUse
+
+        Public Const CARD_FELICAPRIVATE As String = "FelicaPrivate"
+        Public Const CARD_HIDICLASS As String = "HidIClass"
+
+        Public Function IsFelicaPrivate() As Boolean
+            Return IsCard() AndAlso CARD_FELICAPRIVATE.Equals(CardType)
+        End Function
+
+        Public Function IsHidiClass() As Boolean
+            Return IsCard() AndAlso CARD_HIDICLASS.Equals(CardType)
+        End Function
+
+        ''' <summary>
+        ''' The authentication devices a user is enabled for (CUserInfo.EnableAuthDevice, bits):
+        ''' the first and second biometric reader, and the card kinds with a bit of their own.
+        ''' </summary>
+        <Flags()> _
+        Public Enum AuthDeviceEnable
+            None = 0
+            Biometric = 1
+            Biometric2 = 2
+            FelicaPrivate = 4
+            HidiClass = 8
+        End Enum
+#End Region
 
     End Class
 End Namespace
