@@ -216,4 +216,13 @@ Public Class CAuthentication
     End Function
 #End Region
 
+#Region " Bulk maintenance (004) "
+    ''' <summary>The users on the device's second (VLAN) network.</summary>
+    Public Property UserCollectionVLAN() As New UserAuth.CUserInfoCollection
+    Public Property AuthCustomPatternSetting() As New UserAuth.Parameter.CAuthCustomPatternSetting
+    ''' <summary>Whether the device limits functions three ways (colour, black, off) per user.</summary>
+    <System.Xml.Serialization.XmlIgnore()> _
+    Public Property ThreeWayFunctionSetting() As Boolean
+#End Region
+
 End Class

@@ -12,7 +12,7 @@ Public Class Checker
     ''' <summary>
     ''' Appends the characters of strValue that break a pattern to the item's ErrorFormatPatternValue.
     ''' </summary>
-    Protected Shared Sub setPatternUnMatch(ByVal objDefineItem As CDefineItem, ByVal strValue As String, ByVal aryPattern As ArrayList)
+    Protected Shared Overloads Sub setPatternUnMatch(ByVal objDefineItem As CDefineItem, ByVal strValue As String, ByVal aryPattern As ArrayList)
         SyncLock myPatternLock
             Define.Valid.Check.Validater.ErrorFormatPatternValue = objDefineItem.ErrorFormatPatternValue
             setPatternUnMatch(strValue, aryPattern)

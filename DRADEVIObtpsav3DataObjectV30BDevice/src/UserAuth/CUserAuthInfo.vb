@@ -151,6 +151,7 @@ Namespace UserAuth
                 .ExecuteCounterClear = Me.ExecuteCounterClear
                 .IsDisplayValue = Me.IsDisplayValue
             End With
+            copyBulkMaintenanceState(objInfo)
             Return objInfo
         End Function
 
@@ -310,6 +311,42 @@ Namespace UserAuth
                 myIsDisplay = value
             End Set
         End Property
+
+#Region "Bulk maintenance (004)"
+        ''' <summary>
+        ''' The authentication devices the user is enabled for (CUserAuthData.AuthDeviceEnable bits).
+        ''' </summary>
+        <XmlIgnore()> Public Property EnableAuthDevice() As Integer
+        ''' <summary>Whether the password keeps to the Latin characters the device takes.</summary>
+        <XmlIgnore()> Public Property IsLatinPass() As Boolean = True
+        ''' <summary>Whether the user's functions are limited three ways (colour, black, off).</summary>
+        <XmlIgnore()> Public Property ThreeWayFunctionSetting() As Boolean
+
+        Public Sub InitEnableAuthDevice()
+            EnableAuthDevice = CUserAuthData.AuthDeviceEnable.None
+        End Sub
+
+        ''' <summary>
+        ''' Adds the device kind a target device authenticates with: biometric by its reader
+        ''' (Au102 the second), FelicaPrivate and HidIClass cards by their bits; other kinds have none.
+        ''' </summary>
+        Public Sub SetEnableAuthDevice(ByVal authDataType As AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum, ByVal bioType As String)
+            Select Case authDataType
+                Case AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
+                    EnableAuthDevice = EnableAuthDevice Or If(bioType = "Au102", CUserAuthData.AuthDeviceEnable.Biometric2, CUserAuthData.AuthDeviceEnable.Biometric)
+                Case AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
+                    EnableAuthDevice = EnableAuthDevice Or CUserAuthData.AuthDeviceEnable.FelicaPrivate
+                Case AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
+                    EnableAuthDevice = EnableAuthDevice Or CUserAuthData.AuthDeviceEnable.HidiClass
+            End Select
+        End Sub
+
+        Private Sub copyBulkMaintenanceState(ByVal target As CUserInfo)
+            target.EnableAuthDevice = EnableAuthDevice
+            target.IsLatinPass = IsLatinPass
+            target.ThreeWayFunctionSetting = ThreeWayFunctionSetting
+        End Sub
+#End Region
 
     End Class
     ''' <summary>

@@ -174,6 +174,72 @@ Namespace AdminSetting.Permanent
             OtherIc = ExtraCardType
         End Enum
 
+        ''' <summary>
+        ''' The device's authentication kind: Biometric, the first card kind, or NoUse (neither).
+        ''' </summary>
+        <XmlIgnore()> _
+        Public ReadOnly Property AuthDataType() As AuthDataTypeEnum
+            Get
+                If DeviceAuthMethod = DeviceAuthMethod_BiometricAuth Then Return AuthDataTypeEnum.Biometric
+                If IsCard() Then Return cardKind(CardAuthSetting.CardType)
+                Return AuthDataTypeEnum.NoUse
+            End Get
+        End Property
+
+        ''' <summary>The second card kind of a device that reads two (NoUse where none).</summary>
+        <XmlIgnore()> _
+        Public ReadOnly Property AuthDataType2() As AuthDataTypeEnum
+            Get
+                If Not IsCard() Then Return AuthDataTypeEnum.NoUse
+                Return cardKind(CardAuthSetting.CardType2)
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' The kind a card type text names (Felica, Mifare, ..., ExtraCardType_NNN); NoUse for none.
+        ''' </summary>
+        Private Shared Function cardKind(ByVal cardType As String) As AuthDataTypeEnum
+            If String.IsNullOrEmpty(cardType) Then Return AuthDataTypeEnum.NoUse
+            If cardType.StartsWith("ExtraCardType") Then Return AuthDataTypeEnum.ExtraCardType
+            Dim kind As AuthDataTypeEnum
+            If [Enum].TryParse(cardType, True, kind) Then Return kind
+            Return AuthDataTypeEnum.NoUse
+        End Function
+
+        Public Function IsCard() As Boolean
+            Return DeviceAuthMethod = DeviceAuthMethod_CardAuth
+        End Function
+        Public Function IsFelica() As Boolean
+            Return AuthDataType = AuthDataTypeEnum.Felica
+        End Function
+        Public Function IsMifare() As Boolean
+            Return AuthDataType = AuthDataTypeEnum.Mifare
+        End Function
+        Public Function IsMifarePid() As Boolean
+            Return AuthDataType = AuthDataTypeEnum.MifarePid
+        End Function
+        Public Function IsLegicPid() As Boolean
+            Return AuthDataType = AuthDataTypeEnum.LegicPid
+        End Function
+        Public Function IsFelicaPrivate() As Boolean
+            Return AuthDataType = AuthDataTypeEnum.FelicaPrivate
+        End Function
+        Public Function IsHidIClass() As Boolean
+            Return AuthDataType = AuthDataTypeEnum.HidIClass
+        End Function
+        Public Function IsFelica2() As Boolean
+            Return AuthDataType2 = AuthDataTypeEnum.Felica
+        End Function
+        Public Function IsMifare2() As Boolean
+            Return AuthDataType2 = AuthDataTypeEnum.Mifare
+        End Function
+        Public Function IsMifarePid2() As Boolean
+            Return AuthDataType2 = AuthDataTypeEnum.MifarePid
+        End Function
+        Public Function IsAndroid2() As Boolean
+            Return AuthDataType2 = AuthDataTypeEnum.Android
+        End Function
+
 #Region "XXXDeviceAuthMethod"
         Public Const DeviceAuthMethod_CardAuth As String = "CardAuth"
         Public Const DeviceAuthMethod_BiometricAuth As String = "BiometricAuth"

@@ -254,5 +254,16 @@ Public Class CSecurity
             myHddEncipher = CType(value, String)
         End Set
     End Property
+
+    ''' <summary>The security mode (PKI where the device runs in PKI mode) and the least password length.</summary>
+    Public Property SecurityMode() As String
+    Public Property MinPasswordLength() As String = "0"
+
+    <System.Xml.Serialization.XmlIgnore()> _
+    Public ReadOnly Property IsPkiMode() As Boolean
+        Get
+            Return SecurityMode = "PKI"
+        End Get
+    End Property
 End Class
 End Namespace

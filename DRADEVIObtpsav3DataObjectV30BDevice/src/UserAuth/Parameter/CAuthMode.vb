@@ -184,5 +184,15 @@ Public Class CAuthMode
 
 #End Region
 
+    ''' <summary>Whether users may be given administrator rights (On/Off; bulk maintenance, 004).</summary>
+    Public Property AuthorityPermission() As String
+
+    <System.Xml.Serialization.XmlIgnore()> _
+    Public ReadOnly Property IsAuthorityPermission() As Boolean
+        Get
+            Return AuthorityPermission = "On"
+        End Get
+    End Property
+
 End Class
 End Namespace

@@ -260,6 +260,7 @@ Public Class CAuthUserSetting
             .ReferLicence = Me.ReferLicence.Copy
             .ServerName = Me.ServerName
         End With
+        copyBulkMaintenanceSettings(objNewInfo)
 
         Return objNewInfo
     End Function
@@ -337,6 +338,48 @@ Public Class CAuthUserSetting
         myReferLicence.SetDefault()
         myServerName = ""
     End Sub
+
+#Region "Bulk maintenance (004)"
+    ''' <summary>Whether the account is stopped (On/Off).</summary>
+    Public Property AccountStop() As String
+    ''' <summary>Whether the user's track follows the user (On/Off).</summary>
+    Public Property SynchronizedTrack() As String
+    Public Property CopyCustomPattern() As New CUserCustomPattern
+    Public Property ScanCustomPattern() As New CUserCustomPattern
+    Public Property EmpowermentAuthority() As New CEmpowermentAuthority
+    ''' <summary>The wizard's edit state of the setting (not written).</summary>
+    <System.Xml.Serialization.XmlIgnore()> _
+    Public Property EditFlag() As Common.CEnumDefine.EEditFlag = Common.CEnumDefine.EEditFlag.None
+
+    <System.Xml.Serialization.XmlIgnore()> _
+    Public Property IsAccountStop() As Boolean
+        Get
+            Return AccountStop = "On"
+        End Get
+        Set(ByVal value As Boolean)
+            AccountStop = If(value, "On", "Off")
+        End Set
+    End Property
+
+    <System.Xml.Serialization.XmlIgnore()> _
+    Public Property IsSynchronizedTrack() As Boolean
+        Get
+            Return SynchronizedTrack = "On"
+        End Get
+        Set(ByVal value As Boolean)
+            SynchronizedTrack = If(value, "On", "Off")
+        End Set
+    End Property
+
+    Private Sub copyBulkMaintenanceSettings(ByVal target As CAuthUserSetting)
+        target.AccountStop = AccountStop
+        target.SynchronizedTrack = SynchronizedTrack
+        target.CopyCustomPattern = CopyCustomPattern.Copy
+        target.ScanCustomPattern = ScanCustomPattern.Copy
+        target.EmpowermentAuthority = EmpowermentAuthority.Copy
+        target.EditFlag = EditFlag
+    End Sub
+#End Region
 
 End Class
 End Namespace

@@ -156,5 +156,8 @@ Namespace AdminSetting.Permanent.Parameter
             End With
             Return True
         End Function
+
+        ''' <summary>The device's biometric reader (Au101, Au102; bulk maintenance, 004).</summary>
+        Public Property BiometricAuthDeviceType() As String
     End Class
 End Namespace

@@ -94,5 +94,19 @@ Namespace AdminSetting.Permanent.Parameter
             End With
             Return True
         End Function
+
+        ''' <summary>The second card kind of a device that reads two (bulk maintenance, 004).</summary>
+        Public Property CardType2() As String = ""
+        Public Property CardAuthAttributeSetting() As New CCardAuthAttributeSetting
+        ''' <summary>The card kinds offered where several may be chosen (On: several).</summary>
+        Public Property MultiCardTypeSelect() As String
+        Public Property EnableCardTypeList() As New CEnableCardTypeList
+
+        <XmlIgnore()> _
+        Public ReadOnly Property IsMultiCardTypeSelectEnable() As Boolean
+            Get
+                Return MultiCardTypeSelect = "On"
+            End Get
+        End Property
     End Class
 End Namespace

@@ -291,6 +291,24 @@ Public Class CDevice
         CaseDisableNW1
         CaseDisaleNW2
         CaseNotVLANSupport
+        ' The names bulk maintenance (004) gives the networks: NW1/VLAN1 and the main-only check (Negative, toNW1) the main,
+        ' NW2/VLAN2 and Positve the sub network, VLANBoth both, the others no VLAN
+        NW1 = Main
+        VLAN1 = Main
+        Negative = Main
+        toNW1 = Main
+        NW2 = [Sub]
+        VLAN2 = [Sub]
+        Positve = [Sub]
+        VLANBoth = Both
+        NONE = Non
+        NONUSE = Non
+        NoVLAN = Non
+        VLANNone = Non
+        VLANfalse = Non
+        toNone = Non
+        NotSetting = Non
+        SUB_VLAN_0124 = Non
     End Enum
 
     Private Shared Sparrow_1_2_SFP_SysOIDTable As String() = {
@@ -430,6 +448,56 @@ Public Class CDevice
         End If
     End Function
 
+#End Region
+
+#Region "Bulk maintenance (004)"
+    ''' <summary>The network a maintenance access goes over (not saved).</summary>
+    <System.Xml.Serialization.XmlIgnore()> _
+    Public Property TypeOfOperation() As VLANCase
+    ''' <summary>Whether the device takes eight-digit account numbers, as its load found.</summary>
+    <System.Xml.Serialization.XmlIgnore()> _
+    Public Property CanEightDigit() As Boolean
+    ''' <summary>The device's OpenAPI generation, where its load tells (V5; V4 of a Citrine model).</summary>
+    <System.Xml.Serialization.XmlIgnore()> _
+    Public Property IsOpenAPIVer5() As Boolean
+    <System.Xml.Serialization.XmlIgnore()> _
+    Public Property IsOpenAPIVer4AndCitrine() As Boolean
+
+    ''' <summary>The Eagle models (the later data objects' table).</summary>
+    Private Shared EagleSysOIDTable As String() = {
+        "1.3.6.1.4.1.18334.1.1.1.2.1.179.2",
+        "1.3.6.1.4.1.18334.1.1.1.2.1.179.3",
+        "1.3.6.1.4.1.18334.1.2.1.2.1.179.2",
+        "1.3.6.1.4.1.18334.1.2.1.2.1.179.3",
+        "1.3.6.1.4.1.18334.1.1.1.2.1.180.2",
+        "1.3.6.1.4.1.18334.1.1.1.2.1.180.3",
+        "1.3.6.1.4.1.18334.1.2.1.2.1.180.2",
+        "1.3.6.1.4.1.18334.1.2.1.2.1.180.3",
+        "1.3.6.1.4.1.18334.1.1.1.2.1.181.2",
+        "1.3.6.1.4.1.18334.1.1.1.2.1.181.3",
+        "1.3.6.1.4.1.18334.1.2.1.2.1.181.2",
+        "1.3.6.1.4.1.18334.1.2.1.2.1.181.3",
+        "1.3.6.1.4.1.18334.1.1.1.2.1.176.2",
+        "1.3.6.1.4.1.18334.1.1.1.2.1.176.3",
+        "1.3.6.1.4.1.18334.1.2.1.2.1.176.2",
+        "1.3.6.1.4.1.18334.1.2.1.2.1.176.3",
+        "1.3.6.1.4.1.18334.1.1.1.2.1.177.2",
+        "1.3.6.1.4.1.18334.1.1.1.2.1.177.3",
+        "1.3.6.1.4.1.18334.1.2.1.2.1.177.2",
+        "1.3.6.1.4.1.18334.1.2.1.2.1.177.3",
+        "1.3.6.1.4.1.18334.1.1.1.2.1.178.2",
+        "1.3.6.1.4.1.18334.1.1.1.2.1.178.3",
+        "1.3.6.1.4.1.18334.1.2.1.2.1.178.2",
+        "1.3.6.1.4.1.18334.1.2.1.2.1.178.3"
+    }
+
+    ''' <summary>
+    ''' True when the SysObjectId, less its last two characters, is an Eagle model.
+    ''' </summary>
+    Public Shared Function IsEagleDevice(ByVal sOid As String) As Boolean
+        If sOid Is Nothing OrElse sOid.Length < 2 Then Return False
+        Return Array.IndexOf(EagleSysOIDTable, sOid.Substring(0, sOid.Length - 2)) >= 0
+    End Function
 #End Region
 
 End Class
