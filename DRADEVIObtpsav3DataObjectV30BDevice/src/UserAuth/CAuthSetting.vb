@@ -25,6 +25,8 @@ Public Class CAuthSetting
         K2
         C1
         C2
+        ' The server mode of bulk maintenance (004), which reads no tracks from it
+        ADV_SM
     End Enum
     ''' <summary>
     ''' One value per AuthType and TrackType pair accepted by AuthenticateMode. Any other pair gives

@@ -584,42 +584,42 @@ Partial Public Class FWizardMain
                     "GroupName", _
                     100, _
                     HorizontalAlignment.Left, _
-                    CListViewControl.EComparerMode.Text))
+                    CListViewControl.EComparerMode.String))
                 _CSetting.DeviceListListSetting.ListViewColumnDefineCollection.Add( _
                     New CListViewColumnDefine( _
                     "RegisterName", _
                     "RegisterName", _
                     100, _
                     HorizontalAlignment.Left, _
-                    CListViewControl.EComparerMode.Text))
+                    CListViewControl.EComparerMode.String))
                 _CSetting.DeviceListListSetting.ListViewColumnDefineCollection.Add( _
                     New CListViewColumnDefine( _
                     "TypeOfNetwork", _
                     "TypeOfNetwork", _
                     100, _
                     HorizontalAlignment.Left, _
-                    CListViewControl.EComparerMode.Text))
+                    CListViewControl.EComparerMode.String))
                 _CSetting.DeviceListListSetting.ListViewColumnDefineCollection.Add( _
                     New CListViewColumnDefine( _
                     "SysName", _
                     "SysName", _
                     100, _
                     HorizontalAlignment.Left, _
-                    CListViewControl.EComparerMode.Text))
+                    CListViewControl.EComparerMode.String))
                 _CSetting.DeviceListListSetting.ListViewColumnDefineCollection.Add( _
                     New CListViewColumnDefine( _
                     "HostAddress", _
                     "HostAddress", _
                     100, _
                     HorizontalAlignment.Left, _
-                    CListViewControl.EComparerMode.Text))
+                    CListViewControl.EComparerMode.String))
                 _CSetting.DeviceListListSetting.ListViewColumnDefineCollection.Add( _
                     New CListViewColumnDefine( _
                     "ModelName", _
                     "ModelName", _
                     100, _
                     HorizontalAlignment.Left, _
-                    CListViewControl.EComparerMode.Text))
+                    CListViewControl.EComparerMode.String))
 
             End If
             ' デバイスリスト結果の初期化

@@ -73,7 +73,7 @@ Namespace Wizard.user
 
             CResourceUtility.SetResource(Me, ttpWizardBase, Nothing)
 
-            m_LogFolder = MaintenanceData.CMaintenanceDataUtility.GetLogFolder()
+            m_LogFolder = CMaintenanceDataUtility.GetLogFolder()
 
             hlpWizardBase.HelpNamespace = Application.StartupPath & "\plugins\PSDA\runtime\Help\AdminToolHelp.chm"
 
@@ -231,7 +231,7 @@ Namespace Wizard.user
                 Me.culture = objUICultureinfo
                 Thread.CurrentThread.CurrentUICulture = Me.culture
 
-                ret = New DRADEVIO.bt.psa.v3.Library.Sdk2Com.CDeviceVLANSupportConfirm(MaintenanceData.CMaintenanceDataUtility.GetLogFolder())
+                ret = New DRADEVIO.bt.psa.v3.Library.Sdk2Com.CDeviceVLANSupportConfirm(CMaintenanceDataUtility.GetLogFolder())
 
                 ret.HostAddress = _DeviceInfo.HostAddress
                 ret.SysOID = _DeviceInfo.SysObjectId

@@ -1064,6 +1064,11 @@ Public Class CLoadingOption
     End Property
 #End Region
 
+#Region "Bulk maintenance (004)"
+    ''' <summary>The card kinds the device's card reader may read.</summary>
+    Public Property EnableCardType() As New Parameter.CEnableCardTypeOption
+#End Region
+
 End Class
 
 ''' <summary>
@@ -2261,4 +2266,15 @@ Public Class CControllerInfo
 #End Region
 
 End Class
+
+''' <summary>
+''' The card kinds a device's card reader may read (bulk maintenance, 004, offers card kinds by them).
+''' </summary>
+<System.Xml.Serialization.XmlType(Namespace:="DataObjectV30B.Device.AdminSetting.DetailInfo.Parameter")> _
+Public Class CEnableCardTypeOption
+    Public Property EnableMifare() As Boolean
+    Public Property EnableMifarePid() As Boolean
+    Public Property EnableLegicPid() As Boolean
+End Class
+
 End Namespace

@@ -145,6 +145,9 @@ Namespace UserAuth.Parameter
         ''' Deep copy. The five sub-objects are copied through their own Copy, so editing limits on
         ''' the copy leaves this setting unchanged.
         ''' </summary>
+
+        ''' <summary>The track's function limits (bulk maintenance, 004).</summary>
+        Public Property FunctionLimit() As New CFunctionLimit
         Public Function Copy() As CTrackSetting
             Dim ret As New CTrackSetting
             With ret
@@ -159,6 +162,7 @@ Namespace UserAuth.Parameter
                 .ColorPrint = Me.ColorPrint.Copy()
                 .ColorSend = Me.ColorSend.Copy()
                 .BoxNumberLimit = Me.BoxNumberLimit.Copy()
+                .FunctionLimit = Me.FunctionLimit.Copy()
             End With
             Return ret
         End Function

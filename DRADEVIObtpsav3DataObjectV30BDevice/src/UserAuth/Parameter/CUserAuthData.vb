@@ -403,6 +403,7 @@ Namespace UserAuth.Parameter
             Android
             ExtraCard
             IC
+            IC2
             ' The names bulk maintenance (004) also gives FcfGeneral, FcfCampus, Ssfc, MifarePid and LegicPid
             Fcf = FcfGeneral
             Cam = FcfCampus

@@ -66,11 +66,11 @@ Namespace Wizard.track.editor
         Public Shared Function GetTrackPrintEnabled(ByVal objTrackSetting As DataObjectV50.Device.UserAuth.Parameter.CTrackSetting) As String
             With objTrackSetting
                 Select Case .GetFunctionLimitTriStatus
-                    Case DataObjectV50.Device.UserAuth.Parameter.CTrackSetting.LimitTryStatus.Allow
+                    Case DataObjectV50.Device.UserAuth.Parameter.CTrackSetting.LimitTryStatus.AllEnable
                         Return myAllEnable
-                    Case DataObjectV50.Device.UserAuth.Parameter.CTrackSetting.LimitTryStatus.PartlyFunctionLimit
+                    Case DataObjectV50.Device.UserAuth.Parameter.CTrackSetting.LimitTryStatus.PartlyDisable
                         Return myPartlyDisable
-                    Case DataObjectV50.Device.UserAuth.Parameter.CTrackSetting.LimitTryStatus.Prohibit
+                    Case DataObjectV50.Device.UserAuth.Parameter.CTrackSetting.LimitTryStatus.AllDisable
                         Return myAllDisable
                     Case Else
                         ' A status outside the three known values yields an empty string, so the

@@ -77,9 +77,9 @@ Namespace Wizard.user.editor
             Select Case DirectCast(objAuthUserSetting, v4.DataObjectV50.Device.UserAuth.Parameter.CAuthUserSetting).GetFunctionLimitTriStatus()
                 Case (DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CAuthUserSetting.LimitTryStatus.AllEnable)
                     Return myAllDisable
-                Case (DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CAuthUserSetting.LimitTryStatus.AllUnable)
+                Case (DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CAuthUserSetting.LimitTryStatus.AllDisable)
                     Return myAllEnable
-                Case (DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CAuthUserSetting.LimitTryStatus.NotEquall)
+                Case (DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CAuthUserSetting.LimitTryStatus.PartlyDisable)
                     Return myPartlyDisable
                 Case Else
                     Return ""

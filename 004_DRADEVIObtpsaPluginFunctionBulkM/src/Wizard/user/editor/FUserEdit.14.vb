@@ -55,27 +55,27 @@ Namespace Wizard.user.editor
                     Exit Select
 
                 Case "Mifare"
-                    filterCardTypes.Add(ECardType.ICMifare)
+                    filterCardTypes.Add(ECardType.Mifare)
                     Exit Select
 
                 Case "Hid"
-                    filterCardTypes.Add(ECardType.ICHid)
+                    filterCardTypes.Add(ECardType.Hid)
                     Exit Select
 
                 Case "Ssfc"
-                    filterCardTypes.Add(ECardType.CampusFelica)
+                    filterCardTypes.Add(ECardType.Ssfc)
                     Exit Select
 
                 Case "FcfGeneral"
-                    filterCardTypes.Add(ECardType.FareHarukaFelicaGeneral)
+                    filterCardTypes.Add(ECardType.FcfGeneral)
                     Exit Select
 
                 Case "FcfCampus"
-                    filterCardTypes.Add(ECardType.FareHarukaFelicaCampus)
+                    filterCardTypes.Add(ECardType.FcfCampus)
                     Exit Select
 
                 Case "HidIClass"
-                    filterCardTypes.Add(ECardType.ICHidIClass)
+                    filterCardTypes.Add(ECardType.HidIClass)
                     ' Only HidIClass, FelicaPrivate, MifarePid and ExtraCardType_120 to _122 set
                     ' configFile. Every other type passes the value it was initialised with.
                     ' HidIClass uses m_ConfigFile_iClass, FelicaPrivate uses m_ConfigFile, and the
@@ -90,19 +90,18 @@ Namespace Wizard.user.editor
 
                 '[SFCの場合]　LegicPID作成用にカードのUIDをPIDに設定する：2014.08.05
                 Case "LegicPid"
-                    ' "LegicPid" maps to ECardType.SEOS, not to a member named after it.
-                    filterCardTypes.Add(ECardType.SEOS)
+                    filterCardTypes.Add(ECardType.LegicPid)
                     Exit Select
 
                 '[SFCの場合]　LegicPIDの値を取得する：2014.08.05
                 Case "MifarePid"
-                    filterCardTypes.Add(ECardType.ICMifarePid)
+                    filterCardTypes.Add(ECardType.MifarePid)
                     configFile = m_ConfigData
                     Exit Select
 
                 '[SFCの場合]　選択したカード設定ファイルに則したタイプでカードを認識する：2014.08.05
                 Case "Multiple"
-                    filterCardTypes.Add(ECardType.SFCMultiple)
+                    filterCardTypes.Add(ECardType.Multiple)
                     Exit Select
 
                 Case "Android"
@@ -616,9 +615,9 @@ Namespace Wizard.user.editor
                     Me.SetICcardData(cardID, usr, m_OriginalUserList(count))
                     count += 1
                 Next
-            ElseIf Me.m_AuthDeviceController.GetSelectedPlugin().ReadResult = CAuthDevicePlugin.ReadResultEnum.NG_IO_ERR Then
+            ElseIf Me.m_AuthDeviceController.GetSelectedPlugin().ReadResult = CAuthDevicePlugin.ReadResultEnum.ReadError Then
                 MessageBox.Show(Resource.CResourceUtility.getResource("Message_ReadError"), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            ElseIf Me.m_AuthDeviceController.GetSelectedPlugin().ReadResult = CAuthDevicePlugin.ReadResultEnum.SELECTED_PLUGIN_ID_IS_NULL Then
+            ElseIf Me.m_AuthDeviceController.GetSelectedPlugin().ReadResult = CAuthDevicePlugin.ReadResultEnum.CreatePluginInstanceError Then
                 MessageBox.Show(Resource.CResourceUtility.getResource("Message_SelectedPluginError"), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
 
