@@ -51,7 +51,7 @@ Namespace Wizard.abbr
         Private Sub myInit()
 
             '各国語対応
-            CResourceUtility.SetResource(Me, Me.ToolTip1, Nothing)
+            CResourceUtility.SetResource(Me, Me.ToolTip1)
 
         End Sub
 

@@ -113,7 +113,7 @@ Partial Public Class FWizardMain
         m_DeviceListWidth("ModelName") = 120
 
         ' リソース設定
-        CResourceUtility.SetResource(Me, ttpWizardBase, Nothing)
+        CResourceUtility.SetResource(Me, ttpWizardBase)
 
         ' パネル一覧の初期化
         initPanelList()

@@ -218,7 +218,7 @@ Public Class FDeviceListForData
         ' kept whatever SetResource assigns.
         Dim strDataLabel As String = lblDataName.Text
 
-        CResourceUtility.SetResource(Me, Me.ToolTip1, Nothing)
+        CResourceUtility.SetResource(Me, Me.ToolTip1)
 
         lblDataName.Text = strDataLabel
 

@@ -49,7 +49,7 @@ Public Class FEditMultiData
         CUtil.InitFormStyle(Me)
 
         ' Resource の設定
-        CResourceUtility.SetResource(Me, Me.ToolTip1, Nothing)
+        CResourceUtility.SetResource(Me, Me.ToolTip1)
     End Sub
 End Class
 End Namespace

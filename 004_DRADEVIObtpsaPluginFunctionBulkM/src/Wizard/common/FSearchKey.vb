@@ -25,7 +25,7 @@ Public Class FSearchKey
     Private Sub FSearchKey_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CUtil.InitFormStyle(Me)
         'Resource setting
-        Bulkmaintenance.Resource.CResourceUtility.SetResource(Me, Me.ToolTip1, Nothing)
+        Bulkmaintenance.Resource.CResourceUtility.SetResource(Me, Me.ToolTip1)
     End Sub
 End Class
 End Namespace

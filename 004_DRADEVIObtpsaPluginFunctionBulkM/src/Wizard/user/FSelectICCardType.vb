@@ -39,7 +39,7 @@ Public Class FSelectICCardType
         ' controls.
         CUtil.InitFormStyle(Me)
 
-        CResourceUtility.SetResource(Me, Me.ToolTip1, Nothing)
+        CResourceUtility.SetResource(Me, Me.ToolTip1)
     End Sub
 
 End Class

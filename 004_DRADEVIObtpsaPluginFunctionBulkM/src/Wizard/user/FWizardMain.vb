@@ -71,7 +71,7 @@ Namespace Wizard.user
             ' outstanding request count.
             updateVLANData()
 
-            CResourceUtility.SetResource(Me, ttpWizardBase, Nothing)
+            CResourceUtility.SetResource(Me, ttpWizardBase)
 
             m_LogFolder = CMaintenanceDataUtility.GetLogFolder()
 

@@ -186,24 +186,24 @@ Namespace AdminSetting.Permanent
             End Get
         End Property
 
-        ''' <summary>The second card kind of a device that reads two (NoUse where none).</summary>
+        ''' <summary>The second card kind of a device that reads two (error_ where none).</summary>
         <XmlIgnore()> _
         Public ReadOnly Property AuthDataType2() As AuthDataTypeEnum
             Get
-                If Not IsCard() Then Return AuthDataTypeEnum.NoUse
+                If Not IsCard() Then Return AuthDataTypeEnum.error_
                 Return cardKind(CardAuthSetting.CardType2)
             End Get
         End Property
 
         ''' <summary>
-        ''' The kind a card type text names (Felica, Mifare, ..., ExtraCardType_NNN); NoUse for none.
+        ''' The kind a card type text names (Felica, Mifare, ..., ExtraCardType_NNN); error_ for none.
         ''' </summary>
         Private Shared Function cardKind(ByVal cardType As String) As AuthDataTypeEnum
-            If String.IsNullOrEmpty(cardType) Then Return AuthDataTypeEnum.NoUse
+            If String.IsNullOrEmpty(cardType) Then Return AuthDataTypeEnum.error_
             If cardType.StartsWith("ExtraCardType") Then Return AuthDataTypeEnum.ExtraCardType
             Dim kind As AuthDataTypeEnum
             If [Enum].TryParse(cardType, True, kind) Then Return kind
-            Return AuthDataTypeEnum.NoUse
+            Return AuthDataTypeEnum.error_
         End Function
 
         Public Function IsCard() As Boolean

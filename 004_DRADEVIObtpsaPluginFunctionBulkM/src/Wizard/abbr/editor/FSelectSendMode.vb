@@ -12,7 +12,7 @@ Public Class FSelectSendMode
 
         Global.DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Wizard.common.CUtil.InitFormStyle(Me)
 
-        Global.DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Resource.CResourceUtility.SetResource(Me, ToolTip1, Nothing)
+        Global.DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Resource.CResourceUtility.SetResource(Me, ToolTip1)
         ModelEnableTalbe.Add(rdoIPAddressFax_Acs)
         ModelEnableTalbe.Add(rdoSipFax_Acs)
         ' Each button is unhooked before being hooked, so this handler stays attached once and

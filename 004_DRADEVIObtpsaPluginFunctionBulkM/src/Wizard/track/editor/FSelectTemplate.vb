@@ -183,7 +183,7 @@ Public Class FSelectTemplate
 
     Private Sub FSelectTemplate_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CUtil.InitFormStyle(Me)
-        CResourceUtility.SetResource(Me, Me.ToolTip1, Nothing)
+        CResourceUtility.SetResource(Me, Me.ToolTip1)
         Me.initList()
         Me.loadTemplate()
         ' loadTemplate must run before updateList, which reads m_Template.

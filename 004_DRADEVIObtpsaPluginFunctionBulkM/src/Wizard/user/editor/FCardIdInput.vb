@@ -78,7 +78,7 @@ Public Class FCardIdInput
 
     Private Sub FCardIdInput_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CUtil.InitFormStyle(Me)
-        CResourceUtility.SetResource(Me, ToolTip1, Nothing)
+        CResourceUtility.SetResource(Me, ToolTip1)
 
         'カードタイプコンボボックスの作成
         cmbCardType.Items.Add(DispCardType)

@@ -213,7 +213,7 @@ Public Class FSelectTemplate
         Common.CUtil.InitFormStyle(Me)
 
         ' 一括リソース処理
-        Resource.CResourceUtility.SetResource(Me, Me.ToolTip1, Nothing)
+        Resource.CResourceUtility.SetResource(Me, Me.ToolTip1)
 
         ' initList runs before loading, and loadTemplate runs before updateList, because
         ' updateList reads m_Template.

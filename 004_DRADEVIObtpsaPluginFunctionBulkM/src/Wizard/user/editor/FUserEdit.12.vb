@@ -49,7 +49,7 @@ Partial Public Class FUserEdit
         Dim RegisteredCardName As String = String.Empty
         Dim cardnameforidentification As String = String.Empty
         ' Devices that are not set for card authentication add no card types.
-        For Each CurrentDevice As CDevice In Me.m_DispTargetDeviceList
+        For Each CurrentDevice As DataObjectV30B.CDevice In Me.m_DispTargetDeviceList
             If CurrentDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.IsCard Then
                 If CurrentDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType <> DataObjectV30B.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.error_ Then
                     ' The card name is captured only when ExtraCardType is first added, so with

@@ -182,7 +182,7 @@ Partial Public Class FUserEdit
         ''returnと改行操作をなくす
         CUtil.InitFormStyle(Me)
 
-        CResourceUtility.SetResource(Me, ToolTip1, Nothing)
+        CResourceUtility.SetResource(Me, ToolTip1)
 
         IsAllDeviceEagle()
         setFunctionLimitTag2IndexTable()
