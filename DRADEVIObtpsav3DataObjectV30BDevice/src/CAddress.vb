@@ -41,6 +41,9 @@ Public Class CAddress
             Me.myAbbrCollection = value
         End Set
     End Property
+
+    ''' <summary>The speed dials on the device's second (VLAN) network (bulk maintenance, 004).</summary>
+    Public Property AbbrCollectionVLAN() As New DRADEVIO.bt.psa.v3.DataObjectV30B.Device.Address.CAbbrCollection
     ''' <summary> グループ先情報コレクション </summary>
     Private myGroupAbbrCollection As New DRADEVIO.bt.psa.v3.DataObjectV30B.Device.Address.CGroupAbbrCollection
     ''' <summary> グループ先情報コレクション </summary>

@@ -236,6 +236,8 @@ Namespace Address.Parameter
                 .SmimeData = Me.SmimeData
                 .AbbrNo = Me.AbbrNo                                 '2009.10.18 #05
                 .GroupAbbrNo = Me.GroupAbbrNo                                 '2009.11.04 #03
+                .WebDavMode = Me.WebDavMode.Copy
+                .IPFaxT38 = Me.IPFaxT38.Copy
             End With
             Return objInfo
         End Function
@@ -313,5 +315,39 @@ Namespace Address.Parameter
             End Get
         End Property
     #End Region
+
+#Region "Bulk maintenance (004)"
+        Public Property WebDavMode() As New CWebDavMode
+        Public Property IPFaxT38() As New CIPFaxT38Mode
+
+        ''' <summary>
+        ''' The destination the entry's send mode names (mail address, fax number, server, box...),
+        ''' as a list shows it; "" for a mode without one.
+        ''' </summary>
+        Public Function GetAddressString() As String
+            Select Case SendMode
+                Case SendMode_Email
+                    Return EmailMode.ToInfo
+                Case SendMode_Ftp
+                    Return FtpServerMode.Address
+                Case SendMode_Smb
+                    Return SmbMode.Host
+                Case SendMode_Box
+                    Return BoxMode.BoxID
+                Case SendMode_Fax
+                    Return FaxMode.PhoneNumber
+                Case SendMode_Ifax
+                    Return IfaxMode.ToInfo
+                Case "SipFax"
+                    Return SipFaxMode.PhoneNumber
+                Case "IPAddressFax"
+                    Return IPAddressFaxMode.Host
+                Case "WebDav"
+                    Return WebDavMode.Address
+                Case Else
+                    Return ""
+            End Select
+        End Function
+#End Region
     End Class
 End Namespace

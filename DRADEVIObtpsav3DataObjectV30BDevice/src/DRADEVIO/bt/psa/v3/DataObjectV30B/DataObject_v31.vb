@@ -442,6 +442,21 @@ Namespace Address
 #End Region ' other method
 #End Region ' method
 
+#Region "Bulk maintenance (004)"
+        ''' <summary>Whether a forwarding or a TSI setting of the device names the entry (not written).</summary>
+        <System.Xml.Serialization.XmlIgnore()> _
+        Public Property IsLinkedToForward() As Boolean
+        <System.Xml.Serialization.XmlIgnore()> _
+        Public Property IsLinkedToTsi() As Boolean
+
+        ''' <summary>
+        ''' The entry's content without its number (name, search key, often-used mark, send mode and
+        ''' destination, one a line): entries at different numbers with the same content give the same key.
+        ''' </summary>
+        Public Function GetKeyString() As String
+            Return String.Join(ControlChars.CrLf, New String() {Name, SearchKey, WellUse, SendConfiguration.AddressInfo.SendMode, SendConfiguration.AddressInfo.GetAddressString()})
+        End Function
+#End Region
     End Class
 
     ''' <summary>
