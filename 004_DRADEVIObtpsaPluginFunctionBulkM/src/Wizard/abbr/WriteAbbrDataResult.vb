@@ -74,6 +74,13 @@ Public Class WriteAbbrDataResult
     End Sub
 
 
+    ''' <summary>The page's device list (its first column the row's own text).</summary>
+    Private Sub initListView()
+        m_ListViewControl = common.CDeviceListView.InitListView(ltvDeviceList, m_DeviceListSetting, "Status")
+        RemoveHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
+        AddHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
+    End Sub
+
     Private Sub listView_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
 
         ' Sorting reorders rows; progress mirroring for two-network devices relies on row order.

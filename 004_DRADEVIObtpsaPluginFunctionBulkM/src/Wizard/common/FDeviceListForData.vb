@@ -100,6 +100,13 @@ Public Class FDeviceListForData
     ''' Keeps the clicked column, then sorts through m_ListViewControl. That control must already be
     ''' built before any column is clicked.
     ''' </summary>
+    ''' <summary>The page's device list (its first column the row's own text).</summary>
+    Private Sub initListView()
+        m_ListViewControl = CDeviceListView.InitListView(ltvDeviceList, m_DeviceListSetting, If(m_IsAddr, New String() {"AddrNo"}, New String() {}))
+        RemoveHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
+        AddHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
+    End Sub
+
     Private Sub listView_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
         ' クリックされた列番号を保持する
         m_SortColumn = e.Column

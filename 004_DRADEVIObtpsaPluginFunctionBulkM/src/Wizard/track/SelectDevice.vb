@@ -62,6 +62,13 @@ Public Class SelectDevice
     '機能　カラムヘッダークリック時はソートする
     '戻値　なし
     '------------------------------------------------------
+    ''' <summary>The page's device list (its first column the row's own text).</summary>
+    Private Sub initListView()
+        m_ListViewControl = common.CDeviceListView.InitListView(ltvDeviceList, m_DeviceListSetting, "Select")
+        RemoveHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
+        AddHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
+    End Sub
+
     Private Sub listView_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
         '今回クリックされたコラムを設定する
         m_SortColumn = e.Column

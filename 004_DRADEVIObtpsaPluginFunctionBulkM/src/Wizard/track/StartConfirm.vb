@@ -51,6 +51,13 @@ Partial Public Class StartConfirm
 
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     ' 機能： カラム押下時
+    ''' <summary>The page's device list (its first column the row's own text).</summary>
+    Private Sub initListView()
+        m_ListViewControl = common.CDeviceListView.InitListView(ltvDeviceList, m_DeviceListSetting, "Status")
+        RemoveHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
+        AddHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
+    End Sub
+
     Private Sub listView_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
 
         m_SortColumn = e.Column

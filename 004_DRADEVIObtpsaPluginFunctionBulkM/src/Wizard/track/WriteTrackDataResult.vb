@@ -86,6 +86,13 @@ Public Class WriteTrackDataResult
         CUtil.InitFont(Me.Controls)
     End Sub
 
+    ''' <summary>The page's device list (its first column the row's own text).</summary>
+    Private Sub initListView()
+        m_ListViewControl = common.CDeviceListView.InitListView(ltvDeviceList, m_DeviceListSetting, "Status")
+        RemoveHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
+        AddHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
+    End Sub
+
     Private Sub listView_ColumnClick(ByVal sender As Object, ByVal e As ColumnClickEventArgs)
         m_SortColumn = e.Column
         m_ListViewControl.SortColumn(m_SortColumn)

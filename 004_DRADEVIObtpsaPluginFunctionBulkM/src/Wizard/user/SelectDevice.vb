@@ -79,6 +79,13 @@ Public Class SelectDevice
     ''' Remembers the clicked column and lets m_ListViewControl reorder the rows. Selection marks
     ''' live in the device objects, so sorting does not lose them.
     ''' </summary>
+    ''' <summary>The page's device list (its first column the row's own text).</summary>
+    Private Sub initListView()
+        m_ListViewControl = common.CDeviceListView.InitListView(ltvDeviceList, m_DeviceListSetting, "Select")
+        RemoveHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
+        AddHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
+    End Sub
+
     Private Sub listView_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
         ' 選択された列をソート対象列に設定
         Me.m_SortColumn = e.Column

@@ -84,6 +84,13 @@ Public Class WriteUserDataResult
     Private m_ListViewControl As CListViewControl
     Private culture As CultureInfo
 
+    ''' <summary>The page's device list (its first column the row's own text).</summary>
+    Private Sub initListView()
+        m_ListViewControl = common.CDeviceListView.InitListView(ltvDeviceList, m_DeviceListSetting, "Status")
+        RemoveHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
+        AddHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
+    End Sub
+
     Private Sub listView_ColumnClick(ByVal sender As Object, ByVal e As ColumnClickEventArgs)
         Me.m_SortColumn = e.Column
         Me.m_ListViewControl.SortColumn(Me.m_SortColumn)

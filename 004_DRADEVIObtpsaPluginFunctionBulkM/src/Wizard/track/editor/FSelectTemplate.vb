@@ -181,6 +181,11 @@ Public Class FSelectTemplate
         ltvTemplte.EndUpdate()
     End Sub
 
+    ''' <summary>The template list's columns.</summary>
+    Private Sub initList()
+        common.CTemplateListView.InitListView(ltvTemplte)
+    End Sub
+
     Private Sub FSelectTemplate_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CUtil.InitFormStyle(Me)
         CResourceUtility.SetResource(Me, Me.ToolTip1)
