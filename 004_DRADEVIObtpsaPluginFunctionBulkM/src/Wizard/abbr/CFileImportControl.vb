@@ -58,7 +58,7 @@ Namespace Wizard.abbr
             _Request.AbbrRequestItems.AutoChange2 = False
 
             ' The import is limited to at most 2000 rows.
-            _Request.ImportLimitSetting.Limit = FileImportLib.Constant.Fixed.ELimit.Limited
+            _Request.ImportLimitSetting.Limit = FileImportLib.Constant.Fixed.ELimit.LIMIT_YES
             _Request.ImportLimitSetting.LimitMaxRowCount = 2000
 
             _Request.CommonSetting.IsJapan = True
@@ -107,11 +107,11 @@ Namespace Wizard.abbr
             _Request30.AbbrRequestItems.SendModeOptions.SipFax = True
             _Request30.AbbrRequestItems.SendModeOptions.IPAddressFax = True
             _Request30.AbbrRequestItems.SendModeOptions.WebDav = True
-            ' Only a Failure status from the caller's result causes the address book to be rebuilt
+            ' Only a NONE status (no import run yet) from the caller's result causes the address book to be rebuilt
             ' and the V40 library to run again. Every other status goes straight to the message
             ' mapping below with _Result30 as it was filled by SetV3DataObject.
             Select Case _Result30.Status
-                Case FileImportLibV40.Constant.Fixed.EStatus.Failure
+                Case FileImportLibV40.Constant.Fixed.EStatus.NONE
                     ' The checks run from newest data format to oldest: V32, then V30, then V23,
                     ' then the result's own DataObject key. Only the first device found is used,
                     ' so a result holding several versions never mixes their entries.
@@ -121,7 +121,7 @@ Namespace Wizard.abbr
                             Dim table As Hashtable = New Hashtable
                             ' The mode text is upper-cased before comparing, so "Email", "EMAIL"
                             ' and "email" all match. Any text not listed, including an empty one,
-                            ' is stored as ESendMode.Unknown. The rebuild loop below then gives
+                            ' is stored as ESendMode.None. The rebuild loop below then gives
                             ' that row no mode-specific fields.
                             If v32abbr.SendConfiguration.AddressInfo.SendMode.ToUpper = "EMAIL" Then
                                 table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, FileImportLibV40.Constant.Fixed.ESendMode.Email)
@@ -144,17 +144,17 @@ Namespace Wizard.abbr
                             ElseIf v32abbr.SendConfiguration.AddressInfo.SendMode.ToUpper = "IPFAXT38" Then
                                 table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, FileImportLibV40.Constant.Fixed.ESendMode.IpFaxT38)
                             Else
-                                table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, FileImportLibV40.Constant.Fixed.ESendMode.Unknown)
+                                table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, FileImportLibV40.Constant.Fixed.ESendMode.None)
                             End If
 
                             ' Each entry gets a new Hashtable, and every key is added exactly
                             ' once. Hashtable.Add throws ArgumentException on a duplicate key, so
                             ' adding a key twice in one branch would stop the whole import.
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrNo, v32abbr.AbbrNo)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.Name, v32abbr.Name)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.EmailAddress, v32abbr.SendConfiguration.AddressInfo.EmailMode.ToInfo)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.FaxNumber, v32abbr.SendConfiguration.AddressInfo.FaxMode.PhoneNumber)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.IfaxAddress, v32abbr.SendConfiguration.AddressInfo.IfaxMode.ToInfo)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrName, v32abbr.Name)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.EmailToInfo, v32abbr.SendConfiguration.AddressInfo.EmailMode.ToInfo)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.FaxPhoneNumber, v32abbr.SendConfiguration.AddressInfo.FaxMode.PhoneNumber)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.IFaxToInfo, v32abbr.SendConfiguration.AddressInfo.IfaxMode.ToInfo)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SmbHost, v32abbr.SendConfiguration.AddressInfo.SmbMode.Host)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SmbFolder, v32abbr.SendConfiguration.AddressInfo.SmbMode.Folder)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SmbUser, v32abbr.SendConfiguration.AddressInfo.SmbMode.User)
@@ -165,7 +165,7 @@ Namespace Wizard.abbr
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.FtpPassword, v32abbr.SendConfiguration.AddressInfo.FtpServerMode.Password)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.IPAddressFaxHost, v32abbr.SendConfiguration.AddressInfo.IPAddressFaxMode.Host)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.IPAddressFaxPortNo, v32abbr.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SipFaxNumber, v32abbr.SendConfiguration.AddressInfo.SipFaxMode.PhoneNumber)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SipFaxPhoneNumber, v32abbr.SendConfiguration.AddressInfo.SipFaxMode.PhoneNumber)
                             ' Only the V32 branch fills the WebDav keys, because the V30 entries
                             ' read in the other branches are not given WebDav fields here. For
                             ' V30, V23 and V2 input those keys are absent from the table.
@@ -174,11 +174,11 @@ Namespace Wizard.abbr
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.WebDavUser, v32abbr.SendConfiguration.AddressInfo.WebDavMode.User)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.WebDavPassword, v32abbr.SendConfiguration.AddressInfo.WebDavMode.Password)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.EditFlag, v32abbr.EditFlag)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SearchKey, v32abbr.SearchKey)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SerchKey, v32abbr.SearchKey)
                             ' AbbrObject holds a reference to the source entry itself rather than
                             ' its field values. This lets the library reach data that has no key
                             ' of its own.
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrObject, v32abbr)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrInfoObject, v32abbr)
 
                             _Request30.ImportData.DeviceData.AbbrCollection.Add(table)
                         Next
@@ -208,14 +208,14 @@ Namespace Wizard.abbr
                             ElseIf v30abbr.SendConfiguration.AddressInfo.SendMode.ToUpper = "IPFAXT38" Then
                                 table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, FileImportLibV40.Constant.Fixed.ESendMode.IpFaxT38)
                             Else
-                                table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, FileImportLibV40.Constant.Fixed.ESendMode.Unknown)
+                                table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, FileImportLibV40.Constant.Fixed.ESendMode.None)
                             End If
 
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrNo, v30abbr.AbbrNo)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.Name, v30abbr.Name)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.EmailAddress, v30abbr.SendConfiguration.AddressInfo.EmailMode.ToInfo)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.FaxNumber, v30abbr.SendConfiguration.AddressInfo.FaxMode.PhoneNumber)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.IfaxAddress, v30abbr.SendConfiguration.AddressInfo.IfaxMode.ToInfo)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrName, v30abbr.Name)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.EmailToInfo, v30abbr.SendConfiguration.AddressInfo.EmailMode.ToInfo)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.FaxPhoneNumber, v30abbr.SendConfiguration.AddressInfo.FaxMode.PhoneNumber)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.IFaxToInfo, v30abbr.SendConfiguration.AddressInfo.IfaxMode.ToInfo)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SmbHost, v30abbr.SendConfiguration.AddressInfo.SmbMode.Host)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SmbFolder, v30abbr.SendConfiguration.AddressInfo.SmbMode.Folder)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SmbUser, v30abbr.SendConfiguration.AddressInfo.SmbMode.User)
@@ -226,10 +226,10 @@ Namespace Wizard.abbr
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.FtpPassword, v30abbr.SendConfiguration.AddressInfo.FtpServerMode.Password)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.IPAddressFaxHost, v30abbr.SendConfiguration.AddressInfo.IPAddressFaxMode.Host)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.IPAddressFaxPortNo, v30abbr.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SipFaxNumber, v30abbr.SendConfiguration.AddressInfo.SipFaxMode.PhoneNumber)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SipFaxPhoneNumber, v30abbr.SendConfiguration.AddressInfo.SipFaxMode.PhoneNumber)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.EditFlag, v30abbr.EditFlag)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SearchKey, v30abbr.SearchKey)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrObject, v30abbr)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SerchKey, v30abbr.SearchKey)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrInfoObject, v30abbr)
 
                             _Request30.ImportData.DeviceData.AbbrCollection.Add(table)
                         Next
@@ -263,14 +263,14 @@ Namespace Wizard.abbr
                             ElseIf v30abbr.SendConfiguration.AddressInfo.SendMode.ToUpper = "IPFAXT38" Then
                                 table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, FileImportLibV40.Constant.Fixed.ESendMode.IpFaxT38)
                             Else
-                                table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, FileImportLibV40.Constant.Fixed.ESendMode.Unknown)
+                                table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, FileImportLibV40.Constant.Fixed.ESendMode.None)
                             End If
 
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrNo, v30abbr.AbbrNo)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.Name, v30abbr.Name)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.EmailAddress, v30abbr.SendConfiguration.AddressInfo.EmailMode.ToInfo)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.FaxNumber, v30abbr.SendConfiguration.AddressInfo.FaxMode.PhoneNumber)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.IfaxAddress, v30abbr.SendConfiguration.AddressInfo.IfaxMode.ToInfo)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrName, v30abbr.Name)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.EmailToInfo, v30abbr.SendConfiguration.AddressInfo.EmailMode.ToInfo)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.FaxPhoneNumber, v30abbr.SendConfiguration.AddressInfo.FaxMode.PhoneNumber)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.IFaxToInfo, v30abbr.SendConfiguration.AddressInfo.IfaxMode.ToInfo)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SmbHost, v30abbr.SendConfiguration.AddressInfo.SmbMode.Host)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SmbFolder, v30abbr.SendConfiguration.AddressInfo.SmbMode.Folder)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SmbUser, v30abbr.SendConfiguration.AddressInfo.SmbMode.User)
@@ -281,10 +281,10 @@ Namespace Wizard.abbr
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.FtpPassword, v30abbr.SendConfiguration.AddressInfo.FtpServerMode.Password)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.IPAddressFaxHost, v30abbr.SendConfiguration.AddressInfo.IPAddressFaxMode.Host)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.IPAddressFaxPortNo, v30abbr.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SipFaxNumber, v30abbr.SendConfiguration.AddressInfo.SipFaxMode.PhoneNumber)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SipFaxPhoneNumber, v30abbr.SendConfiguration.AddressInfo.SipFaxMode.PhoneNumber)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.EditFlag, v30abbr.EditFlag)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SearchKey, v30abbr.SearchKey)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrObject, v30abbr)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SerchKey, v30abbr.SearchKey)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrInfoObject, v30abbr)
 
                             _Request30.ImportData.DeviceData.AbbrCollection.Add(table)
                         Next
@@ -317,14 +317,14 @@ Namespace Wizard.abbr
                             ElseIf v30abbr.SendConfiguration.AddressInfo.SendMode.ToUpper = "IPFAXT38" Then
                                 table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, FileImportLibV40.Constant.Fixed.ESendMode.IpFaxT38)
                             Else
-                                table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, FileImportLibV40.Constant.Fixed.ESendMode.Unknown)
+                                table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, FileImportLibV40.Constant.Fixed.ESendMode.None)
                             End If
 
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrNo, v30abbr.AbbrNo)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.Name, v30abbr.Name)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.EmailAddress, v30abbr.SendConfiguration.AddressInfo.EmailMode.ToInfo)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.FaxNumber, v30abbr.SendConfiguration.AddressInfo.FaxMode.PhoneNumber)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.IfaxAddress, v30abbr.SendConfiguration.AddressInfo.IfaxMode.ToInfo)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrName, v30abbr.Name)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.EmailToInfo, v30abbr.SendConfiguration.AddressInfo.EmailMode.ToInfo)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.FaxPhoneNumber, v30abbr.SendConfiguration.AddressInfo.FaxMode.PhoneNumber)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.IFaxToInfo, v30abbr.SendConfiguration.AddressInfo.IfaxMode.ToInfo)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SmbHost, v30abbr.SendConfiguration.AddressInfo.SmbMode.Host)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SmbFolder, v30abbr.SendConfiguration.AddressInfo.SmbMode.Folder)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SmbUser, v30abbr.SendConfiguration.AddressInfo.SmbMode.User)
@@ -335,34 +335,34 @@ Namespace Wizard.abbr
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.FtpPassword, v30abbr.SendConfiguration.AddressInfo.FtpServerMode.Password)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.IPAddressFaxHost, v30abbr.SendConfiguration.AddressInfo.IPAddressFaxMode.Host)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.IPAddressFaxPortNo, v30abbr.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SipFaxNumber, v30abbr.SendConfiguration.AddressInfo.SipFaxMode.PhoneNumber)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SipFaxPhoneNumber, v30abbr.SendConfiguration.AddressInfo.SipFaxMode.PhoneNumber)
                             table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.EditFlag, v30abbr.EditFlag)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SearchKey, v30abbr.SearchKey)
-                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrObject, v30abbr)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.SerchKey, v30abbr.SearchKey)
+                            table.Add(FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrInfoObject, v30abbr)
 
                             _Request30.ImportData.DeviceData.AbbrCollection.Add(table)
                         Next
                     End If
 
                     ' The V40 library is not called when the request has no version key. The
-                    ' status becomes IllegalFileFormat, which the second Select turns into the
+                    ' status becomes ERROR_FILE_FORMAT, which the second Select turns into the
                     ' file format message. If none of the device checks above matched, the library
                     ' still runs with an empty AbbrCollection.
                     If _Request.VersionKey Is Nothing OrElse "".Equals(_Request.VersionKey) Then
-                        _Result30.Status = FileImportLibV40.Constant.Fixed.EStatus.IllegalFileFormat
+                        _Result30.Status = FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_FORMAT
                     Else
                         ' _Result30 is replaced here, so the second Select reads the status and
                         ' rows returned by this run, not the caller's original status.
                         _Result30 = _lib.Execute(_Request30)
                     End If
-                ' On Success the library is not run again. The second Select works on _Result30 as
+                ' On OK the library is not run again. The second Select works on _Result30 as
                 ' filled by SetV3DataObject.
-                Case FileImportLibV40.Constant.Fixed.EStatus.Success
+                Case FileImportLibV40.Constant.Fixed.EStatus.OK
                     _v30Device.DeviceData = DataConvertV30.UnityToUnity.V20toV30.CConvertDevice.DataDataToV30(_Result.DataObject.DeviceData).Copy
             End Select
 
             Select Case _Result30.Status
-                Case FileImportLibV40.Constant.Fixed.EStatus.Success
+                Case FileImportLibV40.Constant.Fixed.EStatus.OK
                     Dim fValueV30 As Boolean = False
                     Dim fValueV22 As Boolean = False
                     Dim fValueV20 As Boolean = False
@@ -398,18 +398,18 @@ Namespace Wizard.abbr
                         ' Defaults are set before any field is assigned. A field that the matched
                         ' mode does not set, such as an empty port, keeps its default value.
                         v32abbr.SetDefault(True)
-                        v32abbr.Name = CType(v30table.Item(FileImportLibV40.Constant.Fixed.EAbbrKey.Name), String)
+                        v32abbr.Name = CType(v30table.Item(FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrName), String)
                         ' CType(Nothing, Integer) gives 0. A row with no SendMode entry is
                         ' therefore handled as Email.
                         If CType(v30table.Item(FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode), Integer) = 0 Then
                             v32abbr.SendConfiguration.AddressInfo.SendMode = "Email"
-                            v32abbr.SendConfiguration.AddressInfo.EmailMode.ToInfo = CType(v30table.Item(FileImportLibV40.Constant.Fixed.EAbbrKey.EmailAddress), String)
+                            v32abbr.SendConfiguration.AddressInfo.EmailMode.ToInfo = CType(v30table.Item(FileImportLibV40.Constant.Fixed.EAbbrKey.EmailToInfo), String)
                         ElseIf CType(v30table.Item(FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode), Integer) = 3 Then
                             v32abbr.SendConfiguration.AddressInfo.SendMode = "Fax"
-                            v32abbr.SendConfiguration.AddressInfo.FaxMode.PhoneNumber = CType(v30table.Item(FileImportLibV40.Constant.Fixed.EAbbrKey.FaxNumber), String)
+                            v32abbr.SendConfiguration.AddressInfo.FaxMode.PhoneNumber = CType(v30table.Item(FileImportLibV40.Constant.Fixed.EAbbrKey.FaxPhoneNumber), String)
                         ElseIf CType(v30table.Item(FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode), Integer) = 5 Then
                             v32abbr.SendConfiguration.AddressInfo.SendMode = "Ifax"
-                            v32abbr.SendConfiguration.AddressInfo.IfaxMode.ToInfo = CType(v30table.Item(FileImportLibV40.Constant.Fixed.EAbbrKey.IfaxAddress), String)
+                            v32abbr.SendConfiguration.AddressInfo.IfaxMode.ToInfo = CType(v30table.Item(FileImportLibV40.Constant.Fixed.EAbbrKey.IFaxToInfo), String)
                         ElseIf CType(v30table.Item(FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode), Integer) = 2 Then
                             v32abbr.SendConfiguration.AddressInfo.SendMode = "Smb"
                             v32abbr.SendConfiguration.AddressInfo.SmbMode.Host = CType(v30table.Item(FileImportLibV40.Constant.Fixed.EAbbrKey.SmbHost), String)
@@ -448,7 +448,7 @@ Namespace Wizard.abbr
 
                         ElseIf CType(v30table.Item(FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode), Integer) = 13 Then
                             v32abbr.SendConfiguration.AddressInfo.SendMode = "SipFax"
-                            v32abbr.SendConfiguration.AddressInfo.SipFaxMode.PhoneNumber = CType(v30table.Item(FileImportLibV40.Constant.Fixed.EAbbrKey.SipFaxNumber), String)
+                            v32abbr.SendConfiguration.AddressInfo.SipFaxMode.PhoneNumber = CType(v30table.Item(FileImportLibV40.Constant.Fixed.EAbbrKey.SipFaxPhoneNumber), String)
 
                             v32abbr.FaxConfiguration.NetworkFaxMode.Model = _ModelType.ToString()
                             'WebDav
@@ -476,7 +476,7 @@ Namespace Wizard.abbr
                         ' SearchKey is copied for every row, including rows whose mode matched
                         ' none of the branches above. Such rows are still added, with the default
                         ' send mode.
-                        v32abbr.SearchKey = CType(v30table.Item(FileImportLibV40.Constant.Fixed.EAbbrKey.SearchKey), String)
+                        v32abbr.SearchKey = CType(v30table.Item(FileImportLibV40.Constant.Fixed.EAbbrKey.SerchKey), String)
 
                         ' _v32Device was created empty at the start of this method. Its collection
                         ' therefore holds only the rows from this import, in file order.
@@ -496,19 +496,19 @@ Namespace Wizard.abbr
                 ' caller passed it in.
                 Case FileImportLibV40.Constant.Fixed.EStatus.Cancel
                     outStrError = "Message_CancelDataLoad"
-                Case FileImportLibV40.Constant.Fixed.EStatus.Failure
+                Case FileImportLibV40.Constant.Fixed.EStatus.NONE
                     outStrError = Resource.CResourceUtility.getResource("Message_FailedDataLoad")
-                Case FileImportLibV40.Constant.Fixed.EStatus.HeaderNothing
+                Case FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_TARGET_NOTHING
                     outStrError = Resource.CResourceUtility.getResource("Message_FailedFileEmpty")
-                Case FileImportLibV40.Constant.Fixed.EStatus.DataNothing
+                Case FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_TARGET_NOTHING
                     outStrError = Resource.CResourceUtility.getResource("Message_FailedFileDataNothing")
-                Case FileImportLibV40.Constant.Fixed.EStatus.IllegalFileFormat
+                Case FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_FORMAT
                     outStrError = Resource.CResourceUtility.getResource("Message_FailedFileFormat")
-                Case FileImportLibV40.Constant.Fixed.EStatus.NoSelectedFile
+                Case FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_SELECT
                     outStrError = Resource.CResourceUtility.getResource("Message_FailedFileSelect")
-                Case FileImportLibV40.Constant.Fixed.EStatus.Otherware
+                Case FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_USE
                     outStrError = Resource.CResourceUtility.getResource("Message_FailedFileUsing")
-                Case FileImportLibV40.Constant.Fixed.EStatus.UnmatchPassword
+                Case FileImportLibV40.Constant.Fixed.EStatus.ERROR_UNMATCH_PASSWORD
                     outStrError = Resource.CResourceUtility.getResource("Message_FailedFileUnmatchPassword")
             End Select
             ' The return value is never Nothing. When the load fails, the collection is empty, and

@@ -39,7 +39,7 @@ Namespace Wizard.track
                 objRequest.TrackRequestItems.KeyList.Add(key)
             Next
 
-            objRequest.ImportLimitSetting.Limit = bt.psa.v2.Library.FileImportLib.Constant.Fixed.ELimit.Limit
+            objRequest.ImportLimitSetting.Limit = bt.psa.v2.Library.FileImportLib.Constant.Fixed.ELimit.LIMIT_YES
             ' With Limit mode on, an import is capped at 1000 rows.
             objRequest.ImportLimitSetting.LimitMaxRowCount = 1000
 
@@ -77,7 +77,7 @@ Namespace Wizard.track
             objResultV3.SetV3DataObject(_Result)
             '(2/17)追加ここから
             Select Case objResultV3.Status
-                Case v3.Library.FileImportLibV40.Constant.Fixed.EStatus.Change
+                Case v3.Library.FileImportLibV40.Constant.Fixed.EStatus.NONE
                     ' The device checks run in a fixed order: the v3.0 key first, then the V2.3
                     ' key, then the result's own DataObject key. The first match decides which
                     ' converter builds the v3.0 data.
@@ -91,11 +91,11 @@ Namespace Wizard.track
                             ' info and edit flag. Hashtable.Add throws on a repeated key, so each
                             ' key is added only once per table.
                             Dim ht As New Hashtable
-                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.トラック名, objV30Track.TrackSetting.TrackName)
-                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.パスワード, objV30Track.TrackSetting.TrackPassword)
-                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.トラック情報, objV30Track.TrackSetting.TrackInfo)
-                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.編集フラグ, objV30Track.EditFlag)
-                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.デバイスオブジェクト, objV30Track)
+                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackName, objV30Track.TrackSetting.TrackName)
+                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackPassword, objV30Track.TrackSetting.TrackPassword)
+                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackInfo, objV30Track.TrackSetting.TrackInfo)
+                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.EditFlag, objV30Track.EditFlag)
+                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackInfoObject, objV30Track)
                             objRequestV3.ImportData.DeviceData.TrackCollection.Add(ht)
                         Next
 
@@ -105,11 +105,11 @@ Namespace Wizard.track
                             Case "None"
                                 objRequestV3.ImportData.DeviceData.TrackType = v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.None
                             Case "OnWithUserAuthentication"
-                                objRequestV3.ImportData.DeviceData.TrackType = v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.任意都度
+                                objRequestV3.ImportData.DeviceData.TrackType = v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.OnWithUserAuthentication
                             Case "AccountPassword"
-                                objRequestV3.ImportData.DeviceData.TrackType = v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.アカウントパスワード使用時
+                                objRequestV3.ImportData.DeviceData.TrackType = v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.AccountPassword
                             Case "Password"
-                                objRequestV3.ImportData.DeviceData.TrackType = v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.次に該当する場合にPWをセット
+                                objRequestV3.ImportData.DeviceData.TrackType = v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.Password
                         End Select
                     ElseIf _Result.ContainsDevice(objV30B_DeviceV2_2.Key) Then
                         '初期値設定（変更データ）
@@ -119,11 +119,11 @@ Namespace Wizard.track
                         objV30B_DeviceV3_0.DeviceDataB02 = v3.DataConvertV30.UnityToUnity.V23toV30.CConvertDevice.DataDataToV30(objV30B_DeviceV2_2.DeviceDataB02)
                         For Each objV30Track As v3.DataObjectV30.Device.UserAuth.CTrackInfo In objV30B_DeviceV3_0.DeviceDataB02.Authentication.TrackCollection
                             Dim ht As New Hashtable
-                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.トラック名, objV30Track.TrackSetting.TrackName)
-                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.パスワード, objV30Track.TrackSetting.TrackPassword)
-                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.トラック情報, objV30Track.TrackSetting.TrackInfo)
-                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.編集フラグ, objV30Track.EditFlag)
-                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.デバイスオブジェクト, objV30Track)
+                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackName, objV30Track.TrackSetting.TrackName)
+                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackPassword, objV30Track.TrackSetting.TrackPassword)
+                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackInfo, objV30Track.TrackSetting.TrackInfo)
+                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.EditFlag, objV30Track.EditFlag)
+                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackInfoObject, objV30Track)
                             objRequestV3.ImportData.DeviceData.TrackCollection.Add(ht)
                         Next
 
@@ -133,22 +133,22 @@ Namespace Wizard.track
                             Case "None"
                                 objRequestV3.ImportData.DeviceData.TrackType = v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.None
                             Case "OnWithUserAuthentication"
-                                objRequestV3.ImportData.DeviceData.TrackType = v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.任意都度
+                                objRequestV3.ImportData.DeviceData.TrackType = v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.OnWithUserAuthentication
                             Case "AccountPassword"
-                                objRequestV3.ImportData.DeviceData.TrackType = v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.アカウントパスワード使用時
+                                objRequestV3.ImportData.DeviceData.TrackType = v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.AccountPassword
                             Case "Password"
-                                objRequestV3.ImportData.DeviceData.TrackType = v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.次に該当する場合にPWをセット
+                                objRequestV3.ImportData.DeviceData.TrackType = v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.Password
                         End Select
                     ElseIf _Result.ContainsDevice(_Result.DataObject.Key) Then
                         '初期値設定（共通項目データ）
                         objV30B_DeviceV3_0.DeviceDataB02 = v3.DataConvertV30.UnityToUnity.V20toV30.CConvertDevice.DataDataToV30(DirectCast(_Result.GetDevice(_Result.DataObject.Key), v2.DataObject.CDevice).DeviceDataB02).Copy
                         For Each objV30Track As v3.DataObjectV30.Device.UserAuth.CTrackInfo In objV30B_DeviceV3_0.DeviceDataB02.Authentication.TrackCollection
                             Dim ht As New Hashtable
-                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.トラック名, objV30Track.TrackSetting.TrackName)
-                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.パスワード, objV30Track.TrackSetting.TrackPassword)
-                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.トラック情報, objV30Track.TrackSetting.TrackInfo)
-                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.編集フラグ, objV30Track.EditFlag)
-                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.デバイスオブジェクト, objV30Track)
+                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackName, objV30Track.TrackSetting.TrackName)
+                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackPassword, objV30Track.TrackSetting.TrackPassword)
+                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackInfo, objV30Track.TrackSetting.TrackInfo)
+                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.EditFlag, objV30Track.EditFlag)
+                            ht.Add(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackInfoObject, objV30Track)
                             objRequestV3.ImportData.DeviceData.TrackCollection.Add(ht)
                         Next
 
@@ -158,18 +158,18 @@ Namespace Wizard.track
                             Case "None"
                                 objRequestV3.ImportData.DeviceData.TrackType = v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.None
                             Case "OnWithUserAuthentication"
-                                objRequestV3.ImportData.DeviceData.TrackType = v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.任意都度
+                                objRequestV3.ImportData.DeviceData.TrackType = v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.OnWithUserAuthentication
                             Case "AccountPassword"
-                                objRequestV3.ImportData.DeviceData.TrackType = v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.アカウントパスワード使用時
+                                objRequestV3.ImportData.DeviceData.TrackType = v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.AccountPassword
                             Case "Password"
-                                objRequestV3.ImportData.DeviceData.TrackType = v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.次に該当する場合にPWをセット
+                                objRequestV3.ImportData.DeviceData.TrackType = v3.Library.FileImportLibV40.Constant.Fixed.ETrackType.Password
                         End Select
                     End If
 
-                    ' Only the Change path reaches this check. A request without a VersionKey
+                    ' Only the NONE path reaches this check. A request without a VersionKey
                     ' skips the import controller and is reported as a file format failure.
                     If (_Request.VersionKey Is Nothing) OrElse ("".Equals(_Request.VersionKey)) Then
-                        objResultV3.Status = v3.Library.FileImportLibV40.Constant.Fixed.EStatus.FileFormat
+                        objResultV3.Status = v3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_FORMAT
                     Else
                         objResultV3 = fileImportControllerV3.Execute(objRequestV3)
                     End If
@@ -186,7 +186,7 @@ Namespace Wizard.track
             Select Case objResultV3.Status
 
                 ' This reads objResultV3.Status again, and by now it may differ from the first
-                ' switch. In the Change path it was replaced by the controller's result or set to
+                ' switch. In the NONE path it was replaced by the controller's result or set to
                 ' FileFormat.
                 Case v3.Library.FileImportLibV40.Constant.Fixed.EStatus.OK
 
@@ -194,14 +194,14 @@ Namespace Wizard.track
                     ' new CTrackInfo starts with.
                     For Each objTrackInfoTable As Hashtable In objResultV3.DeviceData.TrackCollection
                         Dim objV30B_TrackInfo As New v3.DataObjectV30.Device.UserAuth.CTrackInfo
-                        If objTrackInfoTable.ContainsKey(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.トラック名) Then
-                            objV30B_TrackInfo.TrackSetting.TrackName = CStr(objTrackInfoTable(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.トラック名))
+                        If objTrackInfoTable.ContainsKey(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackName) Then
+                            objV30B_TrackInfo.TrackSetting.TrackName = CStr(objTrackInfoTable(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackName))
                         End If
-                        If objTrackInfoTable.ContainsKey(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.パスワード) Then
-                            objV30B_TrackInfo.TrackSetting.TrackPassword = CStr(objTrackInfoTable(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.パスワード))
+                        If objTrackInfoTable.ContainsKey(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackPassword) Then
+                            objV30B_TrackInfo.TrackSetting.TrackPassword = CStr(objTrackInfoTable(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackPassword))
                         End If
-                        If objTrackInfoTable.ContainsKey(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.トラック情報) Then
-                            objV30B_TrackInfo.TrackSetting.TrackInfo = CStr(objTrackInfoTable(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.トラック情報))
+                        If objTrackInfoTable.ContainsKey(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackInfo) Then
+                            objV30B_TrackInfo.TrackSetting.TrackInfo = CStr(objTrackInfoTable(v3.Library.FileImportLibV40.Constant.Fixed.ETrackKey.TrackInfo))
                         End If
                         ' Tracks are appended to DeviceData, not DeviceDataB02. Any entries
                         ' already in that collection stay and are counted in rowCount.
@@ -221,21 +221,21 @@ Namespace Wizard.track
                 Case v3.Library.FileImportLibV40.Constant.Fixed.EStatus.Cancel
                     outStrError = "Message_CancelDataLoad"
 
-                ' If Change is still the status after the import step, the import did not
+                ' If NONE is still the status after the import step, the import did not
                 ' complete, so it is reported as a failed load.
-                Case v3.Library.FileImportLibV40.Constant.Fixed.EStatus.Change
+                Case v3.Library.FileImportLibV40.Constant.Fixed.EStatus.NONE
                     outStrError = Resource.CResourceUtility.getResource("Message_FailedDataLoad")
-                Case v3.Library.FileImportLibV40.Constant.Fixed.EStatus.FileEmpty
+                Case v3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_EMPTY
                     outStrError = Resource.CResourceUtility.getResource("Message_FailedFileEmpty")
-                Case v3.Library.FileImportLibV40.Constant.Fixed.EStatus.FileNoItem
+                Case v3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_TARGET_NOTHING
                     outStrError = Resource.CResourceUtility.getResource("Message_FailedFileDataNothing")
-                Case v3.Library.FileImportLibV40.Constant.Fixed.EStatus.FileFormat
+                Case v3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_FORMAT
                     outStrError = Resource.CResourceUtility.getResource("Message_FailedFileFormat")
-                Case v3.Library.FileImportLibV40.Constant.Fixed.EStatus.FileSelect
+                Case v3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_SELECT
                     outStrError = Resource.CResourceUtility.getResource("Message_FailedFileSelect")
-                Case v3.Library.FileImportLibV40.Constant.Fixed.EStatus.FileUsing
+                Case v3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_USE
                     outStrError = Resource.CResourceUtility.getResource("Message_FailedFileUsing")
-                Case v3.Library.FileImportLibV40.Constant.Fixed.EStatus.PasswordError   'V1_0_145追加
+                Case v3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_UNMATCH_PASSWORD   'V1_0_145追加
                     outStrError = Resource.CResourceUtility.getResource("Message_FailedFileUnmatchPassword")
                 ' For any other status, outStrError keeps whatever value the caller passed in.
                 Case Else

@@ -27,7 +27,7 @@ Public Class CFileImportControl
     ' the request is used.
     _Request.VersionKey = newDevice.Key()
 
-    _Request.ImportItem = DRADEVIO.bt.psa.v2.Library.FileImportLib.Constant.Fixed.EImportItem.UserAuth
+    _Request.ImportItem = DRADEVIO.bt.psa.v2.Library.FileImportLib.Constant.Fixed.EImportItem.USER
     _Request.UserRequestItems.AuthTypeServer = False
     _Request.UserRequestItems.TrackOnWith = False
 
@@ -38,7 +38,7 @@ Public Class CFileImportControl
     Next
 
     ' インポート時のインポート件数の上限
-    _Request.ImportLimitSetting.Limit = DRADEVIO.bt.psa.v2.Library.FileImportLib.Constant.Fixed.ELimit.Limit
+    _Request.ImportLimitSetting.Limit = DRADEVIO.bt.psa.v2.Library.FileImportLib.Constant.Fixed.ELimit.LIMIT_YES
     _Request.ImportLimitSetting.LimitMaxRowCount = 1000     ' 階層別の場合、連結したデータ件数数(固定の1000で問題ないと思われる)
 
 
@@ -54,7 +54,7 @@ Public Class CFileImportControl
   End Function
 
   ''' <summary>
-  ''' Wraps the request and result in V40 objects, runs the import only for DeviceError, and returns
+  ''' Wraps the request and result in V40 objects, runs the import only for NONE (none run yet), and returns
   ''' the users as a V30B collection. The return value is never Nothing; on any failure it is an
   ''' empty collection and the reason is in outStrError.
   ''' </summary>
@@ -72,7 +72,7 @@ Public Class CFileImportControl
 
     ' データ削除クラスが使うため、予め機種情報をセットしておく
     Select Case _v3Result.Status
-      Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.DeviceError
+      Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.NONE
         ' The device lookups are tried in this order: the V30 key, the V23 key, then the result's
         ' own DataObject key. The first match wins. If none matches, UserCollection stays empty
         ' but Execute still runs when VersionKey is set.
@@ -81,17 +81,17 @@ Public Class CFileImportControl
           _targetKeyDevice.DeviceDataB02 = DirectCast(_Result.GetDevice(_targetKeyDevice.Key), DRADEVIO.bt.psa.v3.DataObjectV30.CDevice).DeviceDataB02.Copy()
           For Each _user As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CUserInfo In _targetKeyDevice.DeviceDataB02.Authentication.UserCollection
             Dim v30Item As New Hashtable
-            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.ID, _user.AuthUserSetting.UserName)
+            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.UserName, _user.AuthUserSetting.UserName)
             v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.Password, _user.AuthUserSetting.Password)
-            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.E_Mail, _user.AuthUserSetting.Address)
-            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.UserName, _user.AuthUserSetting.TrackName)
+            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.Address, _user.AuthUserSetting.Address)
+            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.TrackName, _user.AuthUserSetting.TrackName)
             v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.EditFlag, _user.EditFlag)
-            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.V30_DataObject, _user)
+            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.UserInfoObject, _user)
             ' Card IDs go into the request only when IsImportCardId is set. Otherwise AuthData is
             ' blanked on the user. Only this V30 branch checks the flag; the V23 and V20 branches
             ' add no CardId_Cipher entry and leave AuthData as it is.
             If _v3Request.IsImportCardId Then
-              v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.CardId_Cipher, _user.UserAuthData.AuthData)
+              v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.CardId, _user.UserAuthData.AuthData)
             Else
               _user.UserAuthData.AuthData = ""
             End If
@@ -100,14 +100,14 @@ Public Class CFileImportControl
           Next
 
           ' AuthType values other than "Device" or "Server", including Nothing, map to
-          ' EAuthType.Nothing.
+          ' EAuthType.None.
           Select Case _targetKeyDevice.DeviceDataB02.Authentication.AuthSetting.AuthMode.AuthType
             Case "Device"
               _v3Request.ImportData.DeviceData.AuthType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EAuthType.Device
             Case "Server"
               _v3Request.ImportData.DeviceData.AuthType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EAuthType.Server
             Case Else
-              _v3Request.ImportData.DeviceData.AuthType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EAuthType.[Nothing]
+              _v3Request.ImportData.DeviceData.AuthType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EAuthType.None
           End Select
 
         ElseIf _Result.ContainsDevice(_targetKeyDeviceV23.Key) Then
@@ -119,12 +119,12 @@ Public Class CFileImportControl
 
           For Each _user As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CUserInfo In _targetKeyDevice.DeviceDataB02.Authentication.UserCollection
             Dim v30Item As New Hashtable
-            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.ID, _user.AuthUserSetting.UserName)
+            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.UserName, _user.AuthUserSetting.UserName)
             v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.Password, _user.AuthUserSetting.Password)
-            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.E_Mail, _user.AuthUserSetting.Address)
-            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.UserName, _user.AuthUserSetting.TrackName)
+            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.Address, _user.AuthUserSetting.Address)
+            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.TrackName, _user.AuthUserSetting.TrackName)
             v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.EditFlag, _user.EditFlag)
-            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.V30_DataObject, _user)
+            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.UserInfoObject, _user)
 
             _v3Request.ImportData.DeviceData.UserCollection.Add(v30Item)
           Next
@@ -135,7 +135,7 @@ Public Class CFileImportControl
             Case "Server"
               _v3Request.ImportData.DeviceData.AuthType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EAuthType.Server
             Case Else
-              _v3Request.ImportData.DeviceData.AuthType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EAuthType.[Nothing]
+              _v3Request.ImportData.DeviceData.AuthType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EAuthType.None
           End Select
 
         ElseIf _Result.ContainsDevice(_Result.DataObject.Key) Then
@@ -144,12 +144,12 @@ Public Class CFileImportControl
 
           For Each _user As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CUserInfo In _targetKeyDevice.DeviceDataB02.Authentication.UserCollection
             Dim v30Item As New Hashtable
-            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.ID, _user.AuthUserSetting.UserName)
+            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.UserName, _user.AuthUserSetting.UserName)
             v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.Password, _user.AuthUserSetting.Password)
-            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.E_Mail, _user.AuthUserSetting.Address)
-            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.UserName, _user.AuthUserSetting.TrackName)
+            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.Address, _user.AuthUserSetting.Address)
+            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.TrackName, _user.AuthUserSetting.TrackName)
             v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.EditFlag, _user.EditFlag)
-            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.V30_DataObject, _user)
+            v30Item.Add(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.UserInfoObject, _user)
 
             _v3Request.ImportData.DeviceData.UserCollection.Add(v30Item)
           Next
@@ -160,28 +160,28 @@ Public Class CFileImportControl
             Case "Server"
               _v3Request.ImportData.DeviceData.AuthType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EAuthType.Server
             Case Else
-              _v3Request.ImportData.DeviceData.AuthType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EAuthType.[Nothing]
+              _v3Request.ImportData.DeviceData.AuthType = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EAuthType.None
           End Select
 
         End If
 
         ' The import runs only when VersionKey is set. A Nothing or empty key turns into
-        ' FileFormatError without calling Execute. MakeRequest fills it from a new CDevice key, so
+        ' ERROR_FILE_FORMAT without calling Execute. MakeRequest fills it from a new CDevice key, so
         ' requests built there pass unless that key is empty.
         If _Request.VersionKey Is Nothing OrElse "".Equals(_Request.VersionKey) Then
-          _v3Result.Status = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.FileFormatError
+          _v3Result.Status = DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_FORMAT
         Else
           _v3Result = _filecontroller.Execute(_v3Request)
         End If
-      Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.Success
-        ' On Success the existing V20 device data is converted to V30. The second switch then
+      Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.OK
+        ' On OK the existing V20 device data is converted to V30. The second switch then
         ' appends the users already held in the result to it.
         _targetKeyDevice.DeviceData = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V20toV30.CConvertDevice.DataDataToV30(_Result.DataObject.DeviceData).Copy()
     End Select
 
     ' インポートしたデータの反映
     Select Case _v3Result.Status
-      Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.Success
+      Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.OK
 
         Dim ErrorMessage As String = ""
         ' Every field read from a hashtable may be missing. A missing key gives Nothing, and CStr
@@ -190,27 +190,27 @@ Public Class CFileImportControl
         For Each _item As Hashtable In _v3Result.DeviceData.UserCollection
           Dim _v30NewUserAuth As New DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CUserInfo
 
-          _v30NewUserAuth.AuthUserSetting.UserName = CStr(_item(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.ID))
+          _v30NewUserAuth.AuthUserSetting.UserName = CStr(_item(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.UserName))
           ErrorMessage = CStr(_item(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.Password))
           If ErrorMessage Is Nothing Then
             ErrorMessage = ""
           End If
           _v30NewUserAuth.AuthUserSetting.Password = ErrorMessage
 
-          ErrorMessage = CStr(_item(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.E_Mail))
+          ErrorMessage = CStr(_item(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.Address))
           If ErrorMessage Is Nothing Then
             ErrorMessage = ""
           End If
           _v30NewUserAuth.AuthUserSetting.Address = ErrorMessage
 
-          ErrorMessage = CStr(_item(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.UserName))
+          ErrorMessage = CStr(_item(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.TrackName))
           If ErrorMessage Is Nothing Then
             ErrorMessage = ""
           End If
           _v30NewUserAuth.AuthUserSetting.TrackName = ErrorMessage
 
 
-          ErrorMessage = CStr(_item(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.CardId_Cipher))
+          ErrorMessage = CStr(_item(DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EUserKey.CardId))
           If ErrorMessage Is Nothing Then
             ErrorMessage = ""
           End If
@@ -233,20 +233,20 @@ Public Class CFileImportControl
 
       Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.Cancel
         outStrError = "Message_CancelDataLoad"
-      Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.DeviceError
+      Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.NONE
         outStrError = Resource.CResourceUtility.getResource("Message_FailedDataLoad")
-      Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.FileEmptyError
+      Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_EMPTY
         outStrError = Resource.CResourceUtility.getResource("Message_FailedFileEmpty")
-      Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.FileDataEmpty
+      Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_TARGET_NOTHING
         'ミニバンとは異なる定数なのでメッセージが異なる
         outStrError = Resource.CResourceUtility.getResource("Message_FailedFileDataNothing")
-      Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.FileFormatError
+      Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_FORMAT
         outStrError = Resource.CResourceUtility.getResource("Message_FailedFileFormat")
-      Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.FileLoadCancel
+      Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_SELECT
         outStrError = Resource.CResourceUtility.getResource("Message_FailedFileSelect")
-      Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.FileLocking
+      Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_FILE_USE
         outStrError = Resource.CResourceUtility.getResource("Message_FailedFileUsing")
-      Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.FileUnmatchPassword
+      Case DRADEVIO.bt.psa.v3.Library.FileImportLibV40.Constant.Fixed.EStatus.ERROR_UNMATCH_PASSWORD
         outStrError = Resource.CResourceUtility.getResource("Message_FailedFileUnmatchPassword")
     End Select
 
