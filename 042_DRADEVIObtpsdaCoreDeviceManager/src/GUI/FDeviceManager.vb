@@ -57,7 +57,9 @@ Namespace GUI
             Dim functionMenu As New ToolStripMenuItem("&Functions")
             For Each entry As Type In m_FunctionPlugins
                 Dim target As Type = entry
-                functionMenu.DropDownItems.Add(entry.Namespace.Substring(CDevicePluginLoader.FUNCTION_PLUGIN_NAMESPACE.Length).Split("."c)(0) + "...", Nothing, Sub() RunFunction(target, m_DeviceListManager.DeviceList))
+                Dim label As String = entry.Namespace.Substring(CDevicePluginLoader.FUNCTION_PLUGIN_NAMESPACE.Length).Split("."c)(0)
+                If entry.Name <> "CWizardControl" Then label += " - " + entry.Name
+                functionMenu.DropDownItems.Add(label + "...", Nothing, Sub() RunFunction(target, m_DeviceListManager.DeviceList))
             Next
             If functionMenu.DropDownItems.Count = 0 Then functionMenu.DropDownItems.Add("(none)").Enabled = False
             menu.Items.Add(functionMenu)
@@ -183,12 +185,16 @@ Namespace GUI
 
             ' The function plug-ins' data folder, where they keep a copy of the file they write (003's settings file).
             IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) + "\SYVOZA JALNEVO\PSDA\Systemdata\data")
-            Dim wizard As Object = Activator.CreateInstance(entry, New Object() {handedOver, MyApp.GuiSettingFile, Me, CAppOption.CreateInstance(MyApp.AppOptionFile)})
+            ' A wizard of several (004's) takes no owner.
+            Dim appOption As CAppOption = CAppOption.CreateInstance(MyApp.AppOptionFile)
+            Dim arguments As Object() = If(entry.GetConstructors()(0).GetParameters().Length = 3, New Object() {handedOver, MyApp.GuiSettingFile, appOption}, New Object() {handedOver, MyApp.GuiSettingFile, Me, appOption})
+            Dim wizard As Object = Activator.CreateInstance(entry, arguments)
             joinEvent(wizard, "OnGetPlugin", "function_GetPlugin")
             joinEvent(wizard, "OnDeviceLockEvent", "function_DeviceLock")
             joinEvent(wizard, "OnReleaseDeivceLockEvent", "function_ReleaseDeviceLock")
             joinEvent(wizard, "OnDeviceAccessEvent", "function_DeviceAccess")
             joinEvent(wizard, "OnChangeDeviceManagementEvent", "function_ChangeDeviceManagement")
+            joinEvent(wizard, "OnFileImportExecute", "function_FileImport")
             Try
                 wizard.Execute()
             Finally
@@ -246,6 +252,7 @@ Namespace GUI
         ''' </summary>
         Private Sub joinEvent(ByVal wizard As Object, ByVal eventName As String, ByVal handlerName As String)
             Dim wizardEvent As Reflection.EventInfo = wizard.GetType().GetEvent(eventName)
+            If wizardEvent Is Nothing Then Return
             Dim handler As Reflection.MethodInfo = GetType(FDeviceManager).GetMethod(handlerName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             wizardEvent.AddEventHandler(wizard, [Delegate].CreateDelegate(wizardEvent.EventHandlerType, Me, handler))
         End Sub
@@ -290,6 +297,14 @@ Namespace GUI
 
         Private Sub function_DeviceAccess(ByVal info As CDeviceManagementInfo, ByVal isEnd As Boolean, ByVal nStatus As Integer, ByVal sMsg As String, ByVal sMsg2 As String)
             Global.DRADEVIO.bt.psda.Core.Library.Logger.CLogger.WriteLog(String.Format("{0} {1}: {2} {3} {4}", info.RegisterName, If(isEnd, "end", "start"), nStatus, sMsg, sMsg2))
+        End Sub
+
+        ''' <summary>
+        ''' A wizard's file import (004's address book, users, tracks): the file-import library runs the
+        ''' request (the file dialog and the file read) and its result goes back to the wizard.
+        ''' </summary>
+        Private Sub function_FileImport(ByVal request As DRADEVIO.bt.psa.v2.Library.FileImportLib.Data.CRequest, ByRef result As DRADEVIO.bt.psa.v2.Library.FileImportLib.Data.CResult)
+            result = New DRADEVIO.bt.psa.v2.Library.FileImportLib.CFileImportController().Execute(request)
         End Sub
 
         Private Sub function_ChangeDeviceManagement(ByVal info As CDeviceManagementInfo)

@@ -22,11 +22,13 @@ Namespace plugin.loader
 
         ''' <summary>
         ''' The entry classes of the function plugins: the GUI.CWizardControl of each
-        ''' DRADEVIO.bt.psa.PluginFunction.* assembly. They share no base type; the program
-        ''' creates them with (devices, GUI-settings path, owner, options) and calls Execute.
+        ''' DRADEVIO.bt.psa.PluginFunction.* assembly, and each wizard of a plugin that holds
+        ''' several (the subclasses of its Wizard.CWizard, as 004's). They share no base type; the
+        ''' program creates them with (devices, GUI-settings path, [owner,] options) and calls Execute.
         ''' </summary>
         Public Shared Function LoadFunctionPlugins(ByVal pluginFolder As String) As List(Of Type)
-            Return FindTypes(pluginFolder, Function(candidate) candidate.IsPublic AndAlso candidate.Name = "CWizardControl" AndAlso candidate.Namespace IsNot Nothing AndAlso candidate.Namespace.StartsWith(FUNCTION_PLUGIN_NAMESPACE))
+            Return FindTypes(pluginFolder, Function(candidate) candidate.IsPublic AndAlso candidate.Namespace IsNot Nothing AndAlso candidate.Namespace.StartsWith(FUNCTION_PLUGIN_NAMESPACE) AndAlso _
+                (candidate.Name = "CWizardControl" OrElse (Not candidate.IsAbstract AndAlso candidate.BaseType IsNot Nothing AndAlso candidate.BaseType.Name = "CWizard")))
         End Function
 
         Public Const FUNCTION_PLUGIN_NAMESPACE As String = "DRADEVIO.bt.psa.PluginFunction."
