@@ -9,7 +9,7 @@ Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 Imports DRADEVIO.OpenAPISDK.BaseLayer
 
 ''' <summary>
-''' The device manager's Functions menu: the function plugins found in the runtime folder (003, 119, 141), and the
+''' The device manager's Functions menu: the function plugins found in the runtime folder (003, 119, 141, and 004's three wizards), and the
 ''' config-file plugin (003) run from it over two stand-in devices (stubs/OpenApiDevice) of the list.
 ''' </summary>
 Public Class FunctionsMenuTests
@@ -25,7 +25,7 @@ Public Class FunctionsMenuTests
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", m_Folder)
         Dim runtime As String = Path.Combine(m_Folder, "runtime")
         Directory.CreateDirectory(runtime)
-        For Each entry As Type In {GetType(DRADEVIO.bt.psa.PluginFunction.BulkConfigFileSetting.GUI.CWizardControl), GetType(DRADEVIO.bt.psa.PluginFunction.BulkRootCertificateSetting.GUI.CWizardControl), GetType(DRADEVIO.bt.psa.PluginFunction.BulkCopyPlus.GUI.CWizardControl)}
+        For Each entry As Type In {GetType(DRADEVIO.bt.psa.PluginFunction.BulkConfigFileSetting.GUI.CWizardControl), GetType(DRADEVIO.bt.psa.PluginFunction.BulkRootCertificateSetting.GUI.CWizardControl), GetType(DRADEVIO.bt.psa.PluginFunction.BulkCopyPlus.GUI.CWizardControl), GetType(DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Wizard.CWizard)}
             File.Copy(entry.Assembly.Location, Path.Combine(runtime, Path.GetFileName(entry.Assembly.Location)))
         Next
 
@@ -86,7 +86,7 @@ Public Class FunctionsMenuTests
 
     <Fact>
     Public Sub FunctionsMenuListsTheFunctionPluginsOfTheRuntimeFolder()
-        Assert.Equal({"BulkConfigFileSetting...", "BulkCopyPlus...", "BulkRootCertificateSetting..."}, FunctionMenu().DropDownItems.Cast(Of ToolStripItem)().Select(Function(item) item.Text).OrderBy(Function(t) t))
+        Assert.Equal({"BulkConfigFileSetting...", "BulkCopyPlus...", "BulkMaintenance - CAbbrMaintenanceWizard...", "BulkMaintenance - CTrackMaintenanceWizard...", "BulkMaintenance - CUserMaintenanceWizard...", "BulkRootCertificateSetting..."}, FunctionMenu().DropDownItems.Cast(Of ToolStripItem)().Select(Function(item) item.Text).OrderBy(Function(t) t))
     End Sub
 
     <Fact>
