@@ -253,22 +253,22 @@ Namespace UserAuth.Parameter
 #Region "Later functions (bulk maintenance, 004)"
         ''' <summary>
         ''' The functions that bulk maintenance (004) edits beside the seven above: text values as the
-        ''' device gives them (Nothing, not written, until set). The *2 flags hold the colour
+        ''' device gives them (empty, not written, until set). The *2 flags hold the colour
         ''' choice of a function (e.g. All, BlackOnly, Off); the others "True"/"False" like the seven.
         ''' </summary>
-        Public Property EnableScanToUsb() As String
-        Public Property EnableAddressManualInput() As String
-        Public Property EnableMobilePrint() As String
-        Public Property EnableWebBrowser() As String
-        Public Property EnableAuthDevice() As String
-        Public Property EnableUsbRead() As String
-        Public Property EnableFileUpload() As String
-        Public Property EnableFileDownload() As String
-        Public Property EnablePrint2() As String
-        Public Property EnablePrintSend2() As String
-        Public Property EnableScan2() As String
-        Public Property EnableCopy2() As String
-        Public Property EnableFaxSend2() As String
+        Public Property EnableScanToUsb() As String = ""
+        Public Property EnableAddressManualInput() As String = ""
+        Public Property EnableMobilePrint() As String = ""
+        Public Property EnableWebBrowser() As String = ""
+        Public Property EnableAuthDevice() As String = ""
+        Public Property EnableUsbRead() As String = ""
+        Public Property EnableFileUpload() As String = ""
+        Public Property EnableFileDownload() As String = ""
+        Public Property EnablePrint2() As String = ""
+        Public Property EnablePrintSend2() As String = ""
+        Public Property EnableScan2() As String = ""
+        Public Property EnableCopy2() As String = ""
+        Public Property EnableFaxSend2() As String = ""
 
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsEnableScanToUsb() As Boolean
