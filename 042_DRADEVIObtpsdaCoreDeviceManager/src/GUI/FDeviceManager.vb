@@ -185,6 +185,15 @@ Namespace GUI
 
             ' The function plug-ins' data folder, where they keep a copy of the file they write (003's settings file).
             IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) + "\SYVOZA JALNEVO\PSDA\Systemdata\data")
+            ' The definitions the function plug-ins ship (004's validator WSDL) go beside it, where they read them.
+            Dim definitions As String = IO.Path.Combine(MyApp.PluginFolder, "Systemdata", "Data", "Define")
+            If IO.Directory.Exists(definitions) Then
+                For Each source As String In IO.Directory.GetFiles(definitions, "*", IO.SearchOption.AllDirectories)
+                    Dim target As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) + "\SYVOZA JALNEVO\PSDA\Systemdata\Data\Define\" + source.Substring(definitions.Length + 1)
+                    IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(target))
+                    IO.File.Copy(source, target, True)
+                Next
+            End If
             ' A wizard of several (004's) takes no owner.
             Dim appOption As CAppOption = CAppOption.CreateInstance(MyApp.AppOptionFile)
             Dim arguments As Object() = If(entry.GetConstructors()(0).GetParameters().Length = 3, New Object() {handedOver, MyApp.GuiSettingFile, appOption}, New Object() {handedOver, MyApp.GuiSettingFile, Me, appOption})

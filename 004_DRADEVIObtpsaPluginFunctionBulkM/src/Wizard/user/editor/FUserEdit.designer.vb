@@ -105,6 +105,8 @@ Partial Public Class FUserEdit
         place(lblUserName_Acs, Me, 12, 15, 150, 20) : place(txtUserName, Me, 170, 12, 250, 22)
         place(lblPassword, Me, 12, 45, 150, 20) : place(txtPassword, Me, 170, 42, 250, 22) : place(chkEditPassword_Acs, Me, 430, 42, 190, 22)
         txtPassword.UseSystemPasswordChar = True
+        ' the validator's keys (CDefineUser) of the fields it checks
+        txtUserName.Tag = "UserName" : txtPassword.Tag = "Password" : txtAddress.Tag = "Address"
         place(lblAddress, Me, 12, 75, 150, 20) : place(txtAddress, Me, 170, 72, 250, 22) : place(chkEditAddress_Acs, Me, 430, 72, 190, 22)
         place(chkSync, Me, 170, 100, 250, 22)
         place(tabUserData, Me, 12, 128, 616, 330)
@@ -122,6 +124,7 @@ Partial Public Class FUserEdit
         place(chkLimitTotal_Acs, tbpCounterLimit, 12, 15, 200, 22) : place(txtLimitTotal, tbpCounterLimit, 220, 15, 100, 22) : place(lblTotalLimitCurrent, tbpCounterLimit, 330, 18, 250, 20)
         place(chkLimitColor_Acs, tbpCounterLimit, 12, 45, 200, 22) : place(txtLimitColor, tbpCounterLimit, 220, 45, 100, 22) : place(lblColorLimitCurrent, tbpCounterLimit, 330, 48, 250, 20)
         place(chkLimitBw_Acs, tbpCounterLimit, 12, 75, 200, 22) : place(txtLimitBw, tbpCounterLimit, 220, 75, 100, 22) : place(lblBwLimitCurrent, tbpCounterLimit, 330, 78, 250, 20)
+        txtLimitTotal.Tag = "TotalPrint.Limit" : txtLimitColor.Tag = "ColorPrint.Limit" : txtLimitBw.Tag = "BwPrint.Limit"
         chkLimitTotal_Acs.ThreeState = True : chkLimitColor_Acs.ThreeState = True : chkLimitBw_Acs.ThreeState = True
         place(pnlAu101, tbpAu101, 0, 0, 600, 290)
         place(lblBiometric101, pnlAu101, 12, 15, 150, 20) : place(lblBioStatus101, pnlAu101, 170, 15, 200, 20)
