@@ -27,6 +27,8 @@ Friend Class WizardDriver
     Public ReadOnly Filters As New List(Of String)
     ''' <summary>The wizard page on which Cancel is clicked instead of going on.</summary>
     Public CancelOn As String = ""
+    ''' <summary>A user the bulk user wizard's edit page appends (its name; its password the name and "pw").</summary>
+    Public NewUser As String = ""
 
     Public Sub New()
         AddHandler m_Timer.Tick, AddressOf Answer
@@ -40,7 +42,7 @@ Friend Class WizardDriver
         Catch ex As Exception
             ' A failure here is the test's own; it is kept and the wizard ended.
             Pages.Add("error:" & ex.ToString())
-            If Application.OpenForms.Count > 0 Then Application.OpenForms(Application.OpenForms.Count - 1).DialogResult = DialogResult.Cancel
+            If Application.OpenForms.Count > 0 Then EndDialog(Application.OpenForms(Application.OpenForms.Count - 1))
         End Try
     End Sub
 
@@ -49,10 +51,10 @@ Friend Class WizardDriver
         Dim dialog As Form = Application.OpenForms(Application.OpenForms.Count - 1)
         If Not dialog.Visible Then Return
         m_Ticks += 1
-        If m_Ticks = 600 Then
+        If m_Ticks Mod 600 = 0 Then
             ' A wizard that does not end in a minute is ended instead of hanging the run.
             Pages.Add("stuck:" & dialog.GetType().Name)
-            dialog.DialogResult = DialogResult.Cancel
+            EndDialog(dialog)
             Return
         End If
         Dim owner As FieldInfo = dialog.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)
@@ -85,11 +87,24 @@ Friend Class WizardDriver
                 If Not m_Done.Add(dialog) Then Return
                 Find(dialog, "txtPassword").Text = Password
                 Click(dialog, Find(dialog, "OK_Button"))
+            Case "FSelectTemplate"
+                ' the first template, as the list offers it
+                If Not m_Done.Add(dialog) Then Return
+                Dim templates As ListView = CType(Find(dialog, "ltvTemplte"), ListView)
+                If templates.Items.Count > 0 Then templates.Items(0).Selected = True
+                Click(dialog, Find(dialog, "btnOK"))
+            Case "FUserEdit"
+                If Not m_Done.Add(dialog) Then Return
+                Find(dialog, "txtUserName").Text = NewUser
+                Find(dialog, "txtPassword").Text = NewUser & "pw"
+                Click(dialog, Find(dialog, "btnOK"))
             Case "FAdminPassword"
                 If Not m_Done.Add(dialog) Then Return
                 Find(dialog, "txtPassword").Text = AdminPassword
                 Click(dialog, Find(dialog, "btnOK_Acs"))
             Case "FWizardMain"
+                ' a page is shown once the wizard has checked its devices
+                If Find(dialog, "pnlClient_No").Controls.Count = 0 Then Return
                 Dim page As Control = Find(dialog, "pnlClient_No").Controls(0)
                 If m_Done.Add(page) Then
                     Pages.Add(page.GetType().Name)
@@ -98,9 +113,10 @@ Friend Class WizardDriver
                         Return
                     End If
                     ' The first page that has a file to pick opens its file dialog; a page that
-                    ' lists devices gets them all marked.
-                    Dim pick As Control = Find(page, "btnSelect_Acs")
-                    Dim list As ListView = CType(Find(page, "lstDevice"), ListView)
+                    ' lists devices (or users) gets them all marked; the user wizard's edit page
+                    ' appends NewUser.
+                    Dim pick As Control = If(Find(page, "btnSelect_Acs"), If(NewUser.Length > 0, Find(page, "btnAppend_Acs"), Nothing))
+                    Dim list As ListView = CType(If(Find(page, "lstDevice"), If(pick IsNot Nothing, Find(page, "ltvDeviceList"), Nothing)), ListView)
                     If list IsNot Nothing Then
                         For Each item As ListViewItem In list.Items
                             item.Selected = True
@@ -121,6 +137,15 @@ Friend Class WizardDriver
                     Click(dialog, nextButton)
                 End If
         End Select
+    End Sub
+
+    ''' <summary>
+    ''' Ends a dialog: by its Cancel button after this tick where it has one (a wizard that asks
+    ''' before it closes gets its question answered), else by its result.
+    ''' </summary>
+    Private Sub EndDialog(ByVal dialog As Form)
+        Dim cancel As Control = Find(dialog, "btnCancel")
+        If TypeOf cancel Is Button AndAlso cancel.Enabled Then Click(dialog, cancel) Else dialog.DialogResult = DialogResult.Cancel
     End Sub
 
     ''' <summary>Clicks after this tick has returned, so that a dialog the click opens gets its own ticks.</summary>

@@ -1,0 +1,73 @@
+Imports DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Wizard.user
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+Imports DRADEVIO.bt.psa.v3.DataObjectV30B
+Imports DRADEVIO.bt.psa.v3.DataObjectV30B.Device.UserAuth
+Imports DRADEVIO.bt.psa.v3.Library.Sdk2Com
+
+''' <summary>
+''' Plug-in 004's wizards as the host's Functions menu runs them (the wizard over the device
+''' list, answered by WizardDriver), against two stand-in devices (stubs/OpenApiDevice) holding
+''' users and tracks (Sdk2Com.Tests' device-maintenance.xml).
+''' </summary>
+Public Class BulkMaintenanceTests
+    Implements IDisposable
+
+    Private ReadOnly m_Devices As New List(Of OpenApiDevice.DeviceServer)
+    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "FunctionPluginsTests" & Guid.NewGuid().ToString("N"))
+
+    Public Sub New()
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", m_Folder)
+        ' The definitions the plug-in ships, in the user's data folder as the program installs them.
+        Dim definitions As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Systemdata", "Data", "Define")
+        For Each source As String In Directory.GetFiles(definitions, "*", SearchOption.AllDirectories)
+            Dim target As String = Path.Combine(m_Folder, "SYVOZA JALNEVO", "PSDA", "Systemdata", "Data", "Define", source.Substring(definitions.Length + 1))
+            Directory.CreateDirectory(Path.GetDirectoryName(target))
+            File.Copy(source, target)
+        Next
+        For i As Integer = 1 To 2
+            Dim device As New OpenApiDevice.DeviceServer(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device-maintenance.xml"))
+            device.Start(0)
+            m_Devices.Add(device)
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each device As OpenApiDevice.DeviceServer In m_Devices
+            device.Stop()
+        Next
+        Directory.Delete(m_Folder, True)
+    End Sub
+
+    ''' <summary>The device list as the host hands it over, with the functions the wizards offer.</summary>
+    Private Function DeviceList() As CDeviceManagementInfoCollection
+        Dim list As CDeviceManagementInfoCollection = BulkConfigFileSettingTests.DeviceList(m_Devices)
+        For Each info As CDeviceManagementInfo In list
+            For Each func As CEnumDefine.EFunction In {CEnumDefine.EFunction.UserAuth, CEnumDefine.EFunction.AccessCheck, CEnumDefine.EFunction._2_23_AuthLocalUser, CEnumDefine.EFunction.Fax}
+                info.LoadConfigList.Add(New CLoadConfig(func) With {.DoLoad = False, .CanOperate = True})
+            Next
+            info.ShowOnList = True
+        Next
+        Return list
+    End Function
+
+    Private Function Users(ByVal device As OpenApiDevice.DeviceServer) As IEnumerable(Of String)
+        Dim read As New CGetAuthentication(m_Folder, CDevice.VLANCase.Non) With {.HostAddress = "127.0.0.1:" & device.Port, .RegisteredMfpName = "stand-in", .AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD}
+        Assert.True(read.Execute())
+        Return read.TargetDevice.DeviceDataB02.Authentication.UserCollection.Cast(Of CUserInfo)().Select(Function(u) u.AuthUserSetting.UserName)
+    End Function
+
+    <Fact>
+    Public Sub AUserAddedInTheUserWizardIsOnBothDevicesAfterTheWrite()
+        ' the stand-ins' audit log is nearly full: the option lets the write go on
+        Dim wizard As New CUserMaintenanceWizard(DeviceList(), Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption With {.BulkFunctionLogNearFullGoNext = True})
+        Using driver As New WizardDriver With {.AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD, .NewUser = "carol"}
+            wizard.Execute()
+            For Each device As OpenApiDevice.DeviceServer In m_Devices
+                Assert.True(Users(device).Contains("carol"), String.Join(",", driver.Pages) & " | " & String.Join(" | ", driver.Messages) & " | " & String.Join(",", driver.Results))
+            Next
+        End Using
+    End Sub
+
+End Class
