@@ -70,4 +70,22 @@ Public Class BulkMaintenanceTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TheCustomPatternBoxesEnableAndDisableTheirPatternLists()
+        Using editor As New DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Wizard.user.editor.FUserEdit
+            Dim copyBox = CType(editor.Controls.Find("chkCopyCustomPatternEnable", True)(0), Windows.Forms.CheckBox)
+            Dim scanBox = CType(editor.Controls.Find("chkScanCustomPatternEnable", True)(0), Windows.Forms.CheckBox)
+            Dim copyList = editor.Controls.Find("cmbCopyCustomPattern", True)(0)
+            Dim scanList = editor.Controls.Find("cmbScanCustomPattern", True)(0)
+            copyBox.Checked = True
+            scanBox.Checked = True
+            Assert.True(copyList.Enabled AndAlso scanList.Enabled)
+            copyBox.Checked = False
+            Assert.False(copyList.Enabled)
+            Assert.True(scanList.Enabled)
+            scanBox.Checked = False
+            Assert.False(scanList.Enabled)
+        End Using
+    End Sub
+
 End Class
