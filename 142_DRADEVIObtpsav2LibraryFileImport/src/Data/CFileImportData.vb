@@ -357,20 +357,6 @@ Namespace Data
             End Set
         End Property
 
-        ''' <summary>
-        ''' Whether the result holds the device data of the format a key names (the device's own Key):
-        ''' the data object the import filled.
-        ''' </summary>
-        Public Function ContainsDevice(ByVal key As String) As Boolean
-            Return myDataObject IsNot Nothing AndAlso key IsNot Nothing AndAlso key.Equals(myDataObject.Key)
-        End Function
-
-        ''' <summary>The device data of the format a key names; Nothing where the result holds none.</summary>
-        Public Function GetDevice(ByVal key As String) As Object
-            If ContainsDevice(key) Then Return myDataObject
-            Return Nothing
-        End Function
-
 #End Region
 
 #Region "公開メソッド"
