@@ -1,4 +1,4 @@
-' Plug-ins 172, 038, 169, 170, 171 and 174 compile this file too, with IOPPH10PLUGIN, GARTALIA, GSMIOPPH10PLUGIN, PELMEDOR, ICARUSPH10PLUGIN or IT5PH33PLUGIN defined.
+' Plug-ins 172, 038, 169, 170, 171, 174 and 176 compile this file too, with IOPPH10PLUGIN, GARTALIA, GSMIOPPH10PLUGIN, PELMEDOR, ICARUSPH10PLUGIN, IT5PH33PLUGIN or IT5PH42PLUGIN defined.
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 #If IOPPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.SdkLibV40.ComSequence.CSdkSequence
@@ -30,6 +30,11 @@ Imports DRADEVIO.bt.psa.v4.SdkLibV67.ComSequence.CSdkSequence
 Imports DRADEVIO.bt.psa.v4.SdkLibV67.PublicInterface
 Imports CPluginDevice = DRADEVIO.bt.psa.v4.DataObjectV67.CDevice
 Imports CPhase2Plugin = DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.CIT5Ph33Plugin
+#ElseIf IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.SdkLibV613.ComSequence.CSdkSequence
+Imports DRADEVIO.bt.psa.v4.SdkLibV613.PublicInterface
+Imports CPluginDevice = DRADEVIO.bt.psa.v4.DataObjectV613.CDevice
+Imports CPhase2Plugin = DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.CIT5Ph42Plugin
 #Else
 Imports DRADEVIO.bt.psa.v4.SdkLibV34.ComSequence.CSdkSequence
 Imports DRADEVIO.bt.psa.v4.SdkLibV34.PublicInterface

@@ -237,7 +237,7 @@ Namespace GUI
                     objMfpGroupSetting.GetDataCount()
 
                 Case TreeItem_ProgramKeySetting
-                    Dim objMfpProgramKeySetting As MdiChild.AddressSetting.MfpProgramKeySetting = DirectCast(myAbstractMfpView(intFunctionItem), MdiChild.AddressSetting.MfpProgramKeySetting)
+                    Dim objMfpProgramKeySetting As Object = myAbstractMfpView(intFunctionItem)
                     objMfpProgramKeySetting.ReDispListView()
                     objMfpProgramKeySetting.GetDataCount()
 
@@ -344,15 +344,13 @@ Namespace GUI
         ''' </summary>
         Public Sub UpDateIpfilteringTree(ByVal objDeviceAdminSetting As DRADEVIO.bt.psa.v4.DataObjectV613.Device.CDeviceAdminSetting)
             '
-            Dim objMfpIPfilteringAdmission As MdiChild.AdminSetting.Network.IPFiltering.MfpAdmissionSetting = _
-               DirectCast(myAbstractMfpView(TreeItem_IpFilterAdmission), MdiChild.AdminSetting.Network.IPFiltering.MfpAdmissionSetting)
+            Dim objMfpIPfilteringAdmission As Object = myAbstractMfpView(TreeItem_IpFilterAdmission)
             ' The settings are loaded into the controls before ReviewSubItem runs on them. The
             ' rejection view below follows the same order.
             objMfpIPfilteringAdmission.ResetObjectToGUI(objDeviceAdminSetting)
             objMfpIPfilteringAdmission.ReviewSubItem()
             '
-            Dim objMfpIPfilteringRejection As MdiChild.AdminSetting.Network.IPFiltering.MfpRejectionSetting = _
-               DirectCast(myAbstractMfpView(TreeItem_IpFilterRejection), MdiChild.AdminSetting.Network.IPFiltering.MfpRejectionSetting)
+            Dim objMfpIPfilteringRejection As Object = myAbstractMfpView(TreeItem_IpFilterRejection)
             objMfpIPfilteringRejection.ResetObjectToGUI(objDeviceAdminSetting)
             objMfpIPfilteringRejection.ReviewSubItem()
 
@@ -364,13 +362,11 @@ Namespace GUI
         ''' </summary>
         Public Sub UpDateIpv6filteringTree(ByVal objDeviceAdminSetting As DRADEVIO.bt.psa.v4.DataObjectV613.Device.CDeviceAdminSetting)
             '
-            Dim objMfpIpv6filteringAdmission As MdiChild.AdminSetting.Network.IPFiltering.MfpIPv6AdmissionSetting = _
-               DirectCast(myAbstractMfpView(TreeItem_Ipv6FilterAdmission), MdiChild.AdminSetting.Network.IPFiltering.MfpIPv6AdmissionSetting)
+            Dim objMfpIpv6filteringAdmission As Object = myAbstractMfpView(TreeItem_Ipv6FilterAdmission)
             objMfpIpv6filteringAdmission.ResetObjectToGUI(objDeviceAdminSetting)
             objMfpIpv6filteringAdmission.ReviewSubItem()
             '
-            Dim objMfpIpv6filteringRejection As MdiChild.AdminSetting.Network.IPFiltering.MfpIPv6RejectionSetting = _
-               DirectCast(myAbstractMfpView(TreeItem_Ipv6FilterRejection), MdiChild.AdminSetting.Network.IPFiltering.MfpIPv6RejectionSetting)
+            Dim objMfpIpv6filteringRejection As Object = myAbstractMfpView(TreeItem_Ipv6FilterRejection)
             objMfpIpv6filteringRejection.ResetObjectToGUI(objDeviceAdminSetting)
             objMfpIpv6filteringRejection.ReviewSubItem()
 
@@ -380,9 +376,7 @@ Namespace GUI
 
             ' Does nothing when the distributed scan view has not been created.
             If myAbstractMfpView(TreeItem_DistributedScan) IsNot Nothing Then
-                Dim objMfpDistributedScanSetting As _
-                    MdiChild.AdminSetting.Network.MfpDistributedScanSetting = _
-                    DirectCast(myAbstractMfpView(TreeItem_DistributedScan), MdiChild.AdminSetting.Network.MfpDistributedScanSetting)
+                Dim objMfpDistributedScanSetting As Object = myAbstractMfpView(TreeItem_DistributedScan)
 
                 'Call enable/disable for Key operator's code
                 objMfpDistributedScanSetting.SetControlEnable()
@@ -394,9 +388,7 @@ Namespace GUI
 
             ' Does nothing when the DPWS extension view has not been created.
             If myAbstractMfpView(TreeItem_DpwsExtension) IsNot Nothing Then
-                Dim objMfpDpwsExtensionSetting As _
-                    MdiChild.AdminSetting.Network.MfpDpwsExtensionSetting = _
-                    DirectCast(myAbstractMfpView(TreeItem_DpwsExtension), MdiChild.AdminSetting.Network.MfpDpwsExtensionSetting)
+                Dim objMfpDpwsExtensionSetting As Object = myAbstractMfpView(TreeItem_DpwsExtension)
 
                 'Call enable/disable for Key operator's code
                 objMfpDpwsExtensionSetting.SetControlEnable()
@@ -408,26 +400,26 @@ Namespace GUI
             ' Refresh2Temp runs only on an open LDAP server view.
             ' SetEnabledAuthLdapServerSettingTree only changes control enabling.
             If myAbstractMfpView(TreeItem_AuthLdapServerSetting) IsNot Nothing Then
-                DirectCast(myAbstractMfpView(TreeItem_AuthLdapServerSetting), MdiChild.AuthSetting.MfpAuthLdapServerSetting).Refresh2Temp()
+                CallByName(myAbstractMfpView(TreeItem_AuthLdapServerSetting), "Refresh2Temp", CallType.Method)
             End If
         End Sub
 
         Public Sub SetEnabledAuthLdapServerSettingTree()
             If myAbstractMfpView(TreeItem_AuthLdapServerSetting) IsNot Nothing Then
-                DirectCast(myAbstractMfpView(TreeItem_AuthLdapServerSetting), MdiChild.AuthSetting.MfpAuthLdapServerSetting).SetEnabled()
+                CallByName(myAbstractMfpView(TreeItem_AuthLdapServerSetting), "SetEnabled", CallType.Method)
             End If
         End Sub
 
         Public Sub UpDatePrintEasyAuthentication()
             ' Same pattern as the LDAP view: refresh only when the PrintEasy view exists.
             If myAbstractMfpView(TreeItem_PrintEasyAuthentication) IsNot Nothing Then
-                DirectCast(myAbstractMfpView(TreeItem_PrintEasyAuthentication), MdiChild.AuthSetting.MfpPrintEasyAuthentication).Refresh2Temp()
+                CallByName(myAbstractMfpView(TreeItem_PrintEasyAuthentication), "Refresh2Temp", CallType.Method)
             End If
         End Sub
 
         Public Sub SetEnabledPrintEasyAuthentication()
             If myAbstractMfpView(TreeItem_PrintEasyAuthentication) IsNot Nothing Then
-                DirectCast(myAbstractMfpView(TreeItem_PrintEasyAuthentication), MdiChild.AuthSetting.MfpPrintEasyAuthentication).SetEnabled()
+                CallByName(myAbstractMfpView(TreeItem_PrintEasyAuthentication), "SetEnabled", CallType.Method)
             End If
         End Sub
 
@@ -444,9 +436,9 @@ Namespace GUI
                             ' For LDAP the column shows the server address, not a domain.
                             Return .LdapServerInfo.ServerAddress
                         ' NTLM v1 and v2 both read the same NtlmDomain field.
-                        Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.AuthServerType.NTLM_V1
+                        Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.AuthServerType.Ntlm
                             Return .NtlmInfo.NtlmDomain
-                        Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.AuthServerType.NTLM_V2
+                        Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.AuthServerType.Ntlmv2
                             Return .NtlmInfo.NtlmDomain
                         ' Server types not listed show an empty string.
                         Case Else

@@ -101,18 +101,18 @@ Namespace GUI
 
             With objAuthenticationServerInfo
                 If .IsExist Then       'エントリチェック追加
-                    ' myServerType must hold at least four names in this order: local, simple
-                    ' group, advanced group, middle server. A shorter array throws here. Unknown
+                    ' myServerType must hold at least four names in this order: Active Directory,
+                    ' LDAP, NTLM, NTLMv2. A shorter array throws here. Unknown
                     ' types give an empty string.
                     Select Case .WhatIsMyServerType
-                        Case AuthServerType.LocalServer
+                        Case AuthServerType.ActiveDirectory
                             '""は取れないので"ローカル"を取る
                             ReturnCode = myServerType(0)
-                        Case AuthServerType.SimpleServerGroup
+                        Case AuthServerType.Ldap
                             ReturnCode = myServerType(1)
-                        Case AuthServerType.AdvancedServerGroup
+                        Case AuthServerType.Ntlm
                             ReturnCode = myServerType(2)
-                        Case AuthServerType.MiddleServer
+                        Case AuthServerType.Ntlmv2
                             ReturnCode = myServerType(3)
                         Case Else
                             ReturnCode = ""

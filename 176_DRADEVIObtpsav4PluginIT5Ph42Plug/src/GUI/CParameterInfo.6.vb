@@ -669,7 +669,7 @@ Partial Public Class CParameterInfo
 
         If blnUpdateUserList Then
             If Not myAbstractMfpView(TreeItem_UserSettingVLAN) Is Nothing Then
-                CType(myAbstractMfpView(TreeItem_UserSettingVLAN), MdiChild.AuthSettingVLAN.MfpUserSettingVLAN).DispListView()
+                CallByName(myAbstractMfpView(TreeItem_UserSettingVLAN), "DispListView", CallType.Method)
             End If
         End If
 

@@ -438,14 +438,14 @@ Namespace GUI
         End Function
 
         ''' <summary>
-        ''' Both Case lists return True. Only modes outside those six, such as eOther, give False.
+        ''' Both Case lists return True. Only modes outside those six, such as MiddleServer, give False.
         ''' </summary>
         Public Function IsServerSetting(ByVal objAuthSetting As CAuthSetting) As Boolean
 
             Select Case objAuthSetting.AuthenticateMode
-                Case CAuthSetting.EAuthMode.eIDPW, CAuthSetting.EAuthMode.ePIN, CAuthSetting.EAuthMode.ePINUserList
+                Case CAuthSetting.EAuthMode.Server, CAuthSetting.EAuthMode.ServerTrack, CAuthSetting.EAuthMode.ServerTrackWith
                     Return True
-                Case CAuthSetting.EAuthMode.eCard, CAuthSetting.EAuthMode.eNone, CAuthSetting.EAuthMode.eIDOnly
+                Case CAuthSetting.EAuthMode.DeviceServer, CAuthSetting.EAuthMode.DeviceServerTrack, CAuthSetting.EAuthMode.DeviceServerTrackWith
                     Return True
                 Case Else
                     Return False
@@ -453,13 +453,13 @@ Namespace GUI
         End Function
 
         ''' <summary>
-        ''' The mode must be in the list and DeviceAuthMethod must be exactly "CardAuth". eCard mode
+        ''' The mode must be in the list and DeviceAuthMethod must be exactly "CardAuth". DeviceServer mode
         ''' always gives False, whatever the device method is.
         ''' </summary>
         Public Function DoAuthLdapServerSetting(ByVal objAuthSetting As CAuthSetting, ByVal objAuthDeviceSetting As CAuthDeviceSetting) As Boolean
 
             Select Case objAuthSetting.AuthenticateMode
-                Case CAuthSetting.EAuthMode.eIDPW, CAuthSetting.EAuthMode.ePIN, CAuthSetting.EAuthMode.ePINUserList, CAuthSetting.EAuthMode.eNone, CAuthSetting.EAuthMode.eIDOnly, CAuthSetting.EAuthMode.eOther
+                Case CAuthSetting.EAuthMode.Server, CAuthSetting.EAuthMode.ServerTrack, CAuthSetting.EAuthMode.ServerTrackWith, CAuthSetting.EAuthMode.DeviceServerTrack, CAuthSetting.EAuthMode.DeviceServerTrackWith, CAuthSetting.EAuthMode.MiddleServer
                     If objAuthDeviceSetting.DeviceAuthMethod = "CardAuth" Then
                         Return True
                     Else
@@ -472,12 +472,12 @@ Namespace GUI
         End Function
 
         ''' <summary>
-        ''' eCard mode gives False even when PrintEasyAuthentication is enabled.
+        ''' DeviceServer mode gives False even when PrintEasyAuthentication is enabled.
         ''' </summary>
         Public Function DoPrintEasyAuthentication(ByVal objAuthSetting As CAuthSetting) As Boolean
 
             Select Case objAuthSetting.AuthenticateMode
-                Case CAuthSetting.EAuthMode.eIDPW, CAuthSetting.EAuthMode.ePIN, CAuthSetting.EAuthMode.ePINUserList, CAuthSetting.EAuthMode.eNone, CAuthSetting.EAuthMode.eIDOnly, CAuthSetting.EAuthMode.eOther
+                Case CAuthSetting.EAuthMode.Server, CAuthSetting.EAuthMode.ServerTrack, CAuthSetting.EAuthMode.ServerTrackWith, CAuthSetting.EAuthMode.DeviceServerTrack, CAuthSetting.EAuthMode.DeviceServerTrackWith, CAuthSetting.EAuthMode.MiddleServer
                     If objAuthSetting.PrintEasyAuthentication.IsEnable = True Then
                         Return True
                     Else

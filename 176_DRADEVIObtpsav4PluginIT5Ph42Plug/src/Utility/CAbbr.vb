@@ -76,7 +76,7 @@ Public Class CAbbr
         For Each objAbbr As DataObjectV613.Device.Address.CAbbr In objAbbrCollection
             With objAbbr
                 If .IsEntry AndAlso Validator(objAbbr, strErrorResource, sUseBoxID, devDate, IsPrefixSuffix) = False Then
-                    .EditFlag = EEditFlag.ErrorEntry
+                    .EditFlag = EEditFlag.OnError
                 End If
             End With
         Next
@@ -133,7 +133,7 @@ Public Class CAbbr
         intErrorCount = 0
         For Each objAbbr As DataObjectV613.Device.Address.CAbbr In objAbbrCollection
             Select Case objAbbr.EditFlag
-                Case EEditFlag.NoEdit, EEditFlag.Entry, EEditFlag.Delete
+                Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Deleted
                     intEntryCount += 1
             End Select
         Next
@@ -189,8 +189,8 @@ Public Class CAbbr
 
         For intCount As Integer = 0 To objFromData.Count - 1
             For intEditCount As Integer = intEditStartRowNew To objToData.Count - 1 Step 1
-                If objToData(intEditCount).EditFlag = EEditFlag.NoEntry Then
-                    objFromData(intCount).EditFlag = v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Entry
+                If objToData(intEditCount).EditFlag = EEditFlag.NotRegistered Then
+                    objFromData(intCount).EditFlag = v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
                     objFromData(intCount).AbbrNo = objToData(intEditCount).AbbrNo
 
                     objToData(intEditCount) = DataConvertV613.UnityToUnity.V20toV613.Address.CAbbr.ConvertItem(objFromData(intCount), Nothing)
@@ -198,7 +198,7 @@ Public Class CAbbr
                     ' Passing Boolean.TrueString means the Box check always runs. The device date
                     ' is taken from the local clock.
                     If Validator(objToData(intEditCount), strErrorResource, Boolean.TrueString, CDate(Now).ToString, IsPrefixSUffix) = False Then
-                        objToData(intEditCount).EditFlag = EEditFlag.ErrorEntry
+                        objToData(intEditCount).EditFlag = EEditFlag.OnError
                     End If
 
                     ' A filled slot is never searched again for later source entries.
@@ -387,7 +387,7 @@ Public Class CAbbr
         Dim NewGroupType As SendGroupType = GetSendGroupType(objEditAbbr.SendConfiguration.AddressInfo.SendMode)
 
         '差がない場合は処理なし
-        If objEditAbbr.EditFlag = EEditFlag.NoEntry Then
+        If objEditAbbr.EditFlag = EEditFlag.NotRegistered Then
             Return DialogResult.OK
         Else
             If (NewGroupType = GroupType) Then
@@ -424,8 +424,8 @@ Public Class CAbbr
                                 Next
                                 If intPos <> -1 Then
                                     .AbbrNoList.RemoveAt(intPos)
-                                    If .EditFlag = EEditFlag.Delete Then
-                                        .EditFlag = EEditFlag.NoEdit
+                                    If .EditFlag = EEditFlag.Deleted Then
+                                        .EditFlag = EEditFlag.Registered
                                     End If
                                     intMemberCount = intMemberCount - 1
                                 End If
@@ -554,8 +554,8 @@ Public Class CAbbr
         For intRowCount As Integer = 0 To objFromData.Count - 1
             '重複編集用に空き番号を保持しておく
             For intEditIndex As Integer = intEditStartRowNew To objToData.Count - 1 Step 1
-                If objToData(intEditIndex).EditFlag = EEditFlag.NoEntry Then
-                    objFromData(intRowCount).EditFlag = EEditFlag.Entry
+                If objToData(intEditIndex).EditFlag = EEditFlag.NotRegistered Then
+                    objFromData(intRowCount).EditFlag = EEditFlag.Appended
                     objFromData(intRowCount).AbbrNo = objToData(intEditIndex).AbbrNo
 
                     '編集領域にデータを反映
@@ -598,7 +598,7 @@ Public Class CAbbr
 
                     'データチェック開始
                     If Validator(objToData(intEditIndex), strErrorResource, Boolean.TrueString, CDate(Now).ToString, IsPrefixSuffix) = False Then
-                        objToData(intEditIndex).EditFlag = EEditFlag.ErrorEntry
+                        objToData(intEditIndex).EditFlag = EEditFlag.OnError
                     End If
 
                     ' The next search starts after the slot just filled. For example, with a start
@@ -618,7 +618,7 @@ Public Class CAbbr
         Dim intCountEmpty As Integer
         For Each objAddress As DataObjectV613.Device.Address.CAbbr In objAbbrCollection
             Select Case objAddress.EditFlag
-                Case EEditFlag.NoEdit, EEditFlag.Entry, EEditFlag.Edit, EEditFlag.Delete
+                Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified, EEditFlag.Deleted
                     intCountEmpty += 1
             End Select
         Next

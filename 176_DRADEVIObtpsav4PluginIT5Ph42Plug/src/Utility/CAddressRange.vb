@@ -30,7 +30,7 @@ Public Class CAddressRange
     Public Shared Function Validator(ByRef objUserInfo As NetworkParameter.CAddressRange, ByRef strErrorResource As String) As Boolean
 
 		If (Not Validater.Execute(objUserInfo)) Then
-			objUserInfo.EditFlag = CEnumDefine.EEditFlag.IMMEDIATE_CORRECTION
+			objUserInfo.EditFlag = CEnumDefine.EEditFlag.Failure
 			strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
 			Return False
 		End If

@@ -29,19 +29,19 @@ Namespace Utility
                     ' entry, because an entry flagged as wrong cannot be relied on to say whether
                     ' it is registered.
                     If objAbbrOriginalCollection.Item(i).IsEntry = True Then
-                        objAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.eEntry_Setting
+                        objAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
                     Else
-                        objAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.eNoEntry_Setting
+                        objAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     End If
                 ElseIf objAbbr.IsEntry = True Then
                     objAbbr.SetDefault(False)
-                    ' An entry marked eEntry_Find is set to be cleared from the device; any other
-                    ' registered entry is set to be registered again with default values.
+                    ' An appended entry, which the device does not hold, is only emptied; any other
+                    ' registered entry is set to be deleted from the device.
                     Select Case objAbbr.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.eEntry_Find
-                            objAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.eNoEntry_Setting
+                        Case Device.Common.CEnumDefine.EEditFlag.Appended
+                            objAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         Case Else
-                            objAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.eEntry_Setting
+                            objAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
                     End Select
 
                 End If
@@ -64,17 +64,17 @@ Namespace Utility
                 If objGroupAbbr.IsError = True Then
                     objGroupAbbr.SetDefault(False)
                     If objGroupAbbrOriginalCollection.Item(i).IsEntry = True Then
-                        objGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.eEntry_Setting
+                        objGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
                     Else
-                        objGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.eNoEntry_Setting
+                        objGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     End If
                 ElseIf objGroupAbbr.IsEntry = True Then
                     objGroupAbbr.SetDefault(False)
                     Select Case objGroupAbbr.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.eEntry_Find
-                            objGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.eNoEntry_Setting
+                        Case Device.Common.CEnumDefine.EEditFlag.Appended
+                            objGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         Case Else
-                            objGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.eEntry_Setting
+                            objGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
                     End Select
 
                 End If
@@ -95,17 +95,17 @@ Namespace Utility
                 If objProgramKey.IsError = True Then
                     objProgramKey.SetDefault(False)
                     If objProgramKeyOriginalCollection.Item(i).IsEntry = True Then
-                        objProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.eEntry_Setting
+                        objProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
                     Else
-                        objProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.eNoEntry_Setting
+                        objProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     End If
                 ElseIf objProgramKey.IsEntry = True Then
                     objProgramKey.SetDefault(False)
                     Select Case objProgramKey.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.eEntry_Find
-                            objProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.eNoEntry_Setting
+                        Case Device.Common.CEnumDefine.EEditFlag.Appended
+                            objProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         Case Else
-                            objProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.eEntry_Setting
+                            objProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
                     End Select
                 End If
                 objProgramKey = Nothing

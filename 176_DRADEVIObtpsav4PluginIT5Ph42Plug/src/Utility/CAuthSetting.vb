@@ -95,7 +95,7 @@ Namespace Utility
             'Security連携Validation。
             If Not SecurityValidator(objAuthSetting, objSecurity, strSecurityErrorResourceList, objSecurityErrorItemList) Then
                 ' On a security failure, the setting is marked as modified before returning.
-                objAuthSetting.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modify
+                objAuthSetting.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
                 Return False
             End If
 

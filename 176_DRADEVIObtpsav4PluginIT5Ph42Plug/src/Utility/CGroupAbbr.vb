@@ -29,8 +29,8 @@ Namespace Utility
 
 
         ''' <summary>
-        ''' Only None, Add and Edit count as entries. Every other flag counts as empty. For example,
-        ''' 10 items with 3 None, 2 Add and 1 Delete give 5 entries and 5 empty. The error count is
+        ''' Only Registered, Appended and Modified count as entries. Every other flag counts as empty. For example,
+        ''' 10 items with 3 Registered, 2 Appended and 1 Deleted give 5 entries and 5 empty. The error count is
         ''' always 0.
         ''' </summary>
         Public Shared Sub DataCount(ByVal objGroupAbbrCollection As DataObjectV613.Device.Address.CGroupAbbrCollection, ByRef intEntryCount As Integer, ByRef intEmptyCount As Integer, ByRef intErrorCount As Integer)
@@ -40,9 +40,9 @@ Namespace Utility
 
             For Each objGroupAbbr As DataObjectV613.Device.Address.CGroupAbbr In objGroupAbbrCollection
                 Select Case objGroupAbbr.EditFlag
-                    Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.None, _
-                         DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add, _
-                         DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Edit
+                    Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
                         intEntryCount += 1
                 End Select
             Next
@@ -59,7 +59,7 @@ Namespace Utility
 
         ''' <summary>
         ''' This removes the listed numbers from every group's member list. A group that keeps
-        ''' members is set to None. A group left with no members is cleared and its program keys are
+        ''' members is set to Registered. A group left with no members is cleared and its program keys are
         ''' removed. Exceptions are swallowed, so groups handled before a failure keep their
         ''' changes.
         ''' </summary>
@@ -95,8 +95,8 @@ Namespace Utility
                     If isEditAbbrNoList Then
                         With objGroupAbbr
                             If .AbbrNoList.Count > 0 Then
-                                ' Any earlier flag, including Add or Edit, is replaced by None.
-                                .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.None
+                                ' Any earlier flag, including Appended or Modified, is replaced by Registered.
+                                .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
                             Else
 
                                 ' The flag is saved before SetDefault so the choice below uses the
@@ -106,13 +106,13 @@ Namespace Utility
                                 .SetDefault(False)
 
                                 Select Case tmpEditFlag
-                                    ' A group in the Add state becomes Blank. Any other state
-                                    ' becomes Delete, and TSI routing to this group number is
+                                    ' A group in the Appended state becomes NotRegistered. Any other state
+                                    ' becomes Deleted, and TSI routing to this group number is
                                     ' reset.
-                                    Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
-                                        .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Blank
+                                    Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
+                                        .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                                     Case Else
-                                        .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete
+                                        .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
                                         ' With False, only entries routed to the group itself are
                                         ' checked, not entries routed to its members.
                                         If (IsLinkToTsi(TsiList, objGroupAbbr, False)) Then
@@ -120,7 +120,7 @@ Namespace Utility
                                         End If
                                 End Select
 
-                                ' This runs for both Blank and Delete, so no program key is left
+                                ' This runs for both NotRegistered and Deleted, so no program key is left
                                 ' pointing at an emptied group.
                                 CProgramKey.RemoveGroupAbbrData(objProgramKeyCollection, .GroupAbbrNo)
                             End If
@@ -189,13 +189,13 @@ Namespace Utility
         End Sub
 
         ''' <summary>
-        ''' This returns OK without asking when the edit is Blank or the send group is unchanged. No
+        ''' This returns OK without asking when the edit is NotRegistered or the send group is unchanged. No
         ''' leaves program keys untouched. Yes deletes the keys that conflict and then refreshes the
         ''' list.
         ''' </summary>
         Public Shared Function LinkCancelToProgram(ByVal objOriginalGroupAbbr As DataObjectV613.Device.Address.CGroupAbbr, ByVal objEditGroupAbbr As DataObjectV613.Device.Address.CGroupAbbr, ByVal objProgramKeyCollection As DataObjectV613.Device.Address.CProgramKeyCollection, ByVal objParameterInfo As GUI.CParameterInfo) As Windows.Forms.DialogResult
             Dim dlgRes As Windows.Forms.DialogResult
-            If objEditGroupAbbr.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Blank Then
+            If objEditGroupAbbr.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                 dlgRes = Windows.Forms.DialogResult.OK
                 Return dlgRes
             ElseIf objEditGroupAbbr.WhatIsMySendGroup() = objOriginalGroupAbbr.WhatIsMySendGroup() Then
@@ -228,18 +228,18 @@ Namespace Utility
         End Function
 
         ''' <summary>
-        ''' None and Edit become Delete. Add, AddUndo and EditUndo become Blank. Any other flag is
+        ''' Registered and Modified become Deleted. Appended, OnError and OnErrorDuplicate become NotRegistered. Any other flag is
         ''' kept, but the data is still cleared and linked program keys are still removed.
         ''' </summary>
         Public Shared Sub DeleteGroupAbbr(ByVal objGroupAbbr As DataObjectV613.Device.Address.CGroupAbbr, ByVal objProgramKeyCollection As DataObjectV613.Device.Address.CProgramKeyCollection)
             With objGroupAbbr
                 Select Case .EditFlag
-                    Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Edit
-                        .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
-                        .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Blank
-                    Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.AddUndo, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.EditUndo
-                        .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Blank
+                    Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
+                        .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
+                        .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                        .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
                 .SetDefault(False)
 

@@ -188,8 +188,8 @@ Namespace Utility
                         ' key; Validator clears it at the start of each call.
                         If Not Validator(objProgramKey, strError, sUseBoxID, False, devDate, IsPrefixSuffix) Then
                             ' Only failing keys are re-flagged. Keys that pass keep whatever flag
-                            ' they had, so an earlier FORMAT_ERROR_ENTRIED is not cleared here.
-                            .EditFlag = EEditFlag.FORMAT_ERROR_ENTRIED
+                            ' they had, so an earlier OnError is not cleared here.
+                            .EditFlag = EEditFlag.OnError
                         End If
                     End If
                 End With
@@ -212,11 +212,11 @@ Namespace Utility
             For Each objProgramKey As DataObjectV613.Device.Address.CProgramKey In objProgramKeyCollection
                 Dim EditFlag As EEditFlag
                 EditFlag = objProgramKey.EditFlag
-                ' The entry count includes keys flagged EMPTY, ENTRIED or VALIDATE_ERROR_EMPTY.
+                ' The entry count includes keys flagged Appended, Registered or OnErrorDuplicate.
                 ' Every other flag, including the deleted and format-error flags, is counted as
                 ' empty.
                 Select Case EditFlag
-                    Case EEditFlag.EMPTY, EEditFlag.ENTRIED, EEditFlag.VALIDATE_ERROR_EMPTY
+                    Case EEditFlag.Appended, EEditFlag.Registered, EEditFlag.OnErrorDuplicate
                         intEntryCount += 1
                 End Select
             Next
@@ -315,13 +315,13 @@ Namespace Utility
                                 Dim blnEditFlg As CEnumDefine.EEditFlag = .EditFlag
 
                                 .SetDefault()
-                                ' Only ENTRIED becomes DELETED_ENTRIED. Every other previous flag,
-                                ' including the error flags, becomes DELETED_EMPTY.
+                                ' Only Registered becomes Deleted. Every other previous flag,
+                                ' including the error flags, becomes NotRegistered.
                                 ' DeleteProgramKey maps the error flags differently.
-                                If blnEditFlg = CEnumDefine.EEditFlag.ENTRIED Then
-                                    .EditFlag = CEnumDefine.EEditFlag.DELETED_ENTRIED
+                                If blnEditFlg = CEnumDefine.EEditFlag.Registered Then
+                                    .EditFlag = CEnumDefine.EEditFlag.Deleted
                                 Else
-                                    .EditFlag = CEnumDefine.EEditFlag.DELETED_EMPTY
+                                    .EditFlag = CEnumDefine.EEditFlag.NotRegistered
                                 End If
                             End If
                         End If
@@ -397,16 +397,16 @@ Namespace Utility
                     With objProgramkey
                         If .WhatIsMySendMode() = CEnumDefine.SendModeType.GROUPABBR Then
                             ' Same rules as RemoveAbbrData, but matched on GroupAbbrNo of
-                            ' GROUPABBR keys. Only ENTRIED becomes DELETED_ENTRIED; every other
-                            ' flag becomes DELETED_EMPTY.
+                            ' GROUPABBR keys. Only Registered becomes Deleted; every other
+                            ' flag becomes NotRegistered.
                             If CInt(.SendConfiguration.AddressInfo.GroupAbbrNo) = CInt(strGroupAbbrNo) Then
                                 Dim blnEditFlg As CEnumDefine.EEditFlag = .EditFlag
 
                                 .SetDefault()
-                                If blnEditFlg = CEnumDefine.EEditFlag.ENTRIED Then
-                                    .EditFlag = CEnumDefine.EEditFlag.DELETED_ENTRIED
+                                If blnEditFlg = CEnumDefine.EEditFlag.Registered Then
+                                    .EditFlag = CEnumDefine.EEditFlag.Deleted
                                 Else
-                                    .EditFlag = CEnumDefine.EEditFlag.DELETED_EMPTY
+                                    .EditFlag = CEnumDefine.EEditFlag.NotRegistered
                                 End If
                             End If
                         End If
@@ -1724,16 +1724,16 @@ Namespace Utility
 
         Shared Sub DeleteProgramKey(ByVal objProgramKey As DataObjectV613.Device.Address.CProgramKey)
             With objProgramKey
-                ' ENTRIED and both error-entried flags become DELETED_ENTRIED. EMPTY and
-                ' VALIDATE_ERROR_EMPTY become DELETED_EMPTY. Any other flag, such as an already
+                ' Registered and both error-entried flags become Deleted. Appended and
+                ' OnErrorDuplicate become NotRegistered. Any other flag, such as an already
                 ' deleted one, is left as it is.
                 Select Case .EditFlag
-                    Case EEditFlag.ENTRIED
-                        .EditFlag = CEnumDefine.EEditFlag.DELETED_ENTRIED
-                    Case EEditFlag.EMPTY, EEditFlag.VALIDATE_ERROR_EMPTY
-                        .EditFlag = CEnumDefine.EEditFlag.DELETED_EMPTY
-                    Case EEditFlag.FORMAT_ERROR_ENTRIED, EEditFlag.VALIDATE_ERROR_ENTRIED
-                        .EditFlag = CEnumDefine.EEditFlag.DELETED_ENTRIED
+                    Case EEditFlag.Registered
+                        .EditFlag = CEnumDefine.EEditFlag.Deleted
+                    Case EEditFlag.Appended, EEditFlag.OnErrorDuplicate
+                        .EditFlag = CEnumDefine.EEditFlag.NotRegistered
+                    Case EEditFlag.OnError, EEditFlag.Modified
+                        .EditFlag = CEnumDefine.EEditFlag.Deleted
                 End Select
                 ' The name is cleared for every flag, including keys whose flag was left
                 ' unchanged.

@@ -70,7 +70,7 @@ Public Class CServerGroupInfo
         ' out of the choices.
         For Each objAuthServerInfo As DataObjectV613.Device.UserAuth.Parameter.CAuthenticationServerInfo In objDevice.DeviceDataB02.Authentication.AuthSetting.ServerGroupSetting.AuthenticationServerInfoList
             Select Case objAuthServerInfo.EditFlag
-                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NO_EDIT, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.EDITED, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.ADDED
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
                     Call aryServerSelect.Add(objAuthServerInfo.Index())
             End Select
         Next objAuthServerInfo
@@ -79,7 +79,7 @@ Public Class CServerGroupInfo
             ' available.
             If (Not objAuthServerGroupInfo.Index().Equals(CurrentServerGroupInfo.Index())) Then
                 Select Case objAuthServerGroupInfo.EditFlag
-                    Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NO_EDIT, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.EDITED, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.ADDED
+                    Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
                         If aryServerSelect.Contains(objAuthServerGroupInfo.ServerSelect1) Then
                             Call aryServerSelect.Remove(objAuthServerGroupInfo.ServerSelect1)
                         End If
@@ -116,8 +116,8 @@ Public Class CServerGroupInfo
         Else
             If IsDuplicateServerGroupName(objAuthServerGroupInfo, intListIndex, ServerGroupInfoList) Then
                 ' A duplicate name or two identical servers also sets the entry's edit flag to
-                ' ERR_DUPLICATE. A missing first server leaves the flag unchanged.
-                objAuthServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.ERR_DUPLICATE
+                ' OnErrorDuplicate. A missing first server leaves the flag unchanged.
+                objAuthServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 strErrorResource = "ValidateError_ServerGroupNameDuplicated"
                 ' This records which field failed, alongside the resource key.
                 Validater.ErrorItem_AUTH_SETTING_AUTHENTICATION_SERVER_GROUP_INFO = Fixed.AUTH_SETTING_SERVER_GROUP_INFO.ServerGroupName
@@ -130,7 +130,7 @@ Public Class CServerGroupInfo
                     Validater.ErrorItem_AUTH_SETTING_AUTHENTICATION_SERVER_GROUP_INFO = Fixed.AUTH_SETTING_SERVER_GROUP_INFO.ServerSelect1
                     Return False
                 ElseIf objAuthServerGroupInfo.ServerSelect1.Equals(objAuthServerGroupInfo.ServerSelect2) Then
-                    objAuthServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.ERR_DUPLICATE
+                    objAuthServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     strErrorResource = "ValidateError_BothServerSelectionDuplicated"
                     Validater.ErrorItem_AUTH_SETTING_AUTHENTICATION_SERVER_GROUP_INFO = Fixed.AUTH_SETTING_SERVER_GROUP_INFO.ServerSelect2
                     Return False

@@ -52,7 +52,7 @@ Public Class CSubjectContent
             ' passes keeps whatever flag it already had.
             If (objPageNameList.Item(devIndex).IsEntry = True) AndAlso _
                (Validator(objPageNameList.Item(devIndex), strErrorResource) = False) Then
-                objPageNameList.Item(devIndex).EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.ErrorData
+                objPageNameList.Item(devIndex).EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
             End If
         Next
     End Sub

@@ -46,7 +46,7 @@ Namespace Utility
             ' The checks run in this order and stop at the first failure, so EditFlag and
             ' strErrorResource always describe only the first failing check.
             If Not Define.Validater.Execute(objAuthSetting, objTrackInfo.TrackSetting) Then
-                objTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.cENTRY_ERR
+                objTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.OnError
                 strErrorResource = CValidateError.ToResource(Define.Validater.ErrorStatus, Define.Validater.ErrorFormatPatternValue)
                 Return False
             End If
@@ -55,14 +55,14 @@ Namespace Utility
                 ' ErrorItem_TRACK_SETTING lives on the shared Define.Validater, so each failing
                 ' entry overwrites the value left by the previous one.
                 Define.Validater.ErrorItem_TRACK_SETTING = Define.Constant.Fixed.TRACK_SETTING.TrackPassword
-                objTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.cENTRY_ERR
+                objTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.OnError
                 strErrorResource = "Error_PasswordAgreement_Variable"
                 Return False
             End If
 
             ' èdï°É`ÉFÉbÉN
             If CTrack.IsDuplicate(objTrackInfo, intListIndex, objTrackCollection, objAuthSetting.TrackMode.TrackType) Then
-                objTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.cENTRY_DUPLICATED
+                objTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 ' The error item and message follow the tracking mode, matching the field that
                 ' IsDuplicate compared.
                 If objAuthSetting.TrackMode.TrackType = "Password" Then
@@ -92,7 +92,7 @@ Namespace Utility
             For Each objTrack As Device.UserAuth.CTrackInfo In objTrackCollection
                 ' Only entries still flagged new are validated. nCount is raised for every item,
                 ' so it stays equal to the position passed on to IsDuplicate.
-                If (objTrack.EditFlag = Device.Common.CEnumDefine.EEditFlag.cNEW_ENTRY) Then
+                If (objTrack.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended) Then
                     If objTrack IsNot Nothing Then
                         InitLimitValue(objTrack.TrackSetting, IsMonochrome)
                     End If
@@ -121,10 +121,10 @@ Namespace Utility
                     If .Item(intTrackCount) IsNot Nothing Then
                         InitLimitValue(.Item(intTrackCount).TrackSetting, IsMonochrome)
                     End If
-                    ' Deleted entries keep cDELETE and skip validation, though their limits were
+                    ' Deleted entries keep Deleted and skip validation, though their limits were
                     ' still normalized above.
-                    If (.Item(intTrackCount).EditFlag <> Device.Common.CEnumDefine.EEditFlag.cDELETE) Then
-                        ' A failed check keeps the cENTRY_ERR or cENTRY_DUPLICATED flag set by
+                    If (.Item(intTrackCount).EditFlag <> Device.Common.CEnumDefine.EEditFlag.Deleted) Then
+                        ' A failed check keeps the OnError or OnErrorDuplicate flag set by
                         ' Validator. Only entries that pass are reflagged here.
                         If (Validator(objAuthSetting, objSecurity, .Item(intTrackCount), intTrackCount, objTrackCollection, strErrorResource)) Then
                             ' Items are matched with the original collection by position only. An
@@ -132,11 +132,11 @@ Namespace Utility
                             ' or edited by comparison with the item at the same index, so
                             ' inserting or removing earlier items shifts every later comparison.
                             If (intTrackCount > objOriginalTrackCollection.Count - 1) Then
-                                .Item(intTrackCount).EditFlag = Device.Common.CEnumDefine.EEditFlag.cNEW_ENTRY
+                                .Item(intTrackCount).EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                             ElseIf (.Item(intTrackCount).Equals(objOriginalTrackCollection.Item(intTrackCount))) Then
-                                .Item(intTrackCount).EditFlag = Device.Common.CEnumDefine.EEditFlag.cNO_EDITED
+                                .Item(intTrackCount).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                             Else
-                                .Item(intTrackCount).EditFlag = Device.Common.CEnumDefine.EEditFlag.cEDITED
+                                .Item(intTrackCount).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                             End If
                         End If
                     End If
@@ -258,7 +258,7 @@ Namespace Utility
             Dim nCount As Integer = 0
             For nIdx As Integer = 0 To objFromData.Count - 1
                 Dim objTrackInfo As New Device.UserAuth.CTrackInfo
-                objTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.cNEW_ENTRY
+                objTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
 
                 ' Each source entry is converted into a fresh V613 object flagged as new. The
                 ' return value always equals objFromData.Count.
@@ -286,7 +286,7 @@ Namespace Utility
             Dim nCount As Integer = 0
             With objFromData
                 For nIdx As Integer = 0 To .Count - 1
-                    .Item(nIdx).EditFlag = Device.Common.CEnumDefine.EEditFlag.cNEW_ENTRY
+                    .Item(nIdx).EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                     ' Enable-init grants every function ("All"), turns printing and colour sending
                     ' on, and disables custom copy and scan patterns.
                     If blnDoEnableInit Then
@@ -327,7 +327,7 @@ Namespace Utility
                     End If
                     ' The source items themselves are changed and then added, so both collections
                     ' hold the same instances afterwards. The source entries also end up flagged
-                    ' cNEW_ENTRY.
+                    ' Appended.
                     objToData.Add(objFromData.Item(nIdx))
                     nCount += 1
                 Next

@@ -87,7 +87,7 @@ Namespace Utility
             '簡易PW必須チェック
             If Validater.Execute(objUserInfo.AuthUserSetting) = False Then
                 '簡易PW未入力
-                objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Error
+                objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
                 ' Validater.Execute leaves its status and format pattern in Validater, and
                 ' ToResource turns them into the resource key handed back. Because
                 ' strErrorResource was cleared on entry, a passing row always returns an empty
@@ -109,7 +109,7 @@ Namespace Utility
                 If "ICCardAuthPINCodeAuth".Equals(objDeviceInfo.CardAuthSetting.CardActionSetting) Then
                     If objUserInfo.AuthUserSetting.PINCode.Equals("") OrElse objUserInfo.AuthUserSetting.PINCode.Equals(String.Empty) OrElse objUserInfo.AuthUserSetting.PINCode = Nothing Then
                         '簡易PW未入力
-                        objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Error
+                        objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
                         Validater.ErrorStatus = Fixed.ERR_STATUS.Necessary
                         Validater.ErrorItem_AUTH_USER_SETTING = Fixed.AUTH_USER_SETTING.PINCode
                         strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
@@ -120,7 +120,7 @@ Namespace Utility
                     ' the ten-digit "9999999999", fails here as Numeric.
                     If Int32.TryParse(objUserInfo.AuthUserSetting.PINCode, tm_min) = False Then
                         ' Errorだったら
-                        objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Error
+                        objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
                         Validater.ErrorStatus = Fixed.ERR_STATUS.Numeric
                         Validater.ErrorItem_AUTH_USER_SETTING = Fixed.AUTH_USER_SETTING.PINCode
                         strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
@@ -134,7 +134,7 @@ Namespace Utility
                     ' zeros count: with PinCodeDigit "4", "0123" passes and "123" fails. A
                     ' PinCodeDigit written as "04" would match no PIN.
                     If strPinCodeDigit.Equals(objUserInfo.AuthUserSetting.PINCode.Length.ToString()) = False Then
-                        objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Error
+                        objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
                         Validater.ErrorStatus = Fixed.ERR_STATUS.StrFixLength
                         Validater.ErrorItem_AUTH_USER_SETTING = Fixed.AUTH_USER_SETTING.PINCode
                         strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
@@ -145,7 +145,7 @@ Namespace Utility
                 If "OneOnMultiPINCodeAuth".Equals(objDeviceInfo.BiometricAuthSetting.BioActionSetting) Then
                     If objUserInfo.AuthUserSetting.PINCode.Equals("") OrElse objUserInfo.AuthUserSetting.PINCode.Equals(String.Empty) OrElse objUserInfo.AuthUserSetting.PINCode = Nothing Then
                         '簡易PW未入力
-                        objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Error
+                        objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
                         Validater.ErrorStatus = Fixed.ERR_STATUS.Necessary
                         Validater.ErrorItem_AUTH_USER_SETTING = Fixed.AUTH_USER_SETTING.PINCode
                         strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
@@ -154,7 +154,7 @@ Namespace Utility
 
                     If Int32.TryParse(objUserInfo.AuthUserSetting.PINCode, tm_min) = False Then
                         ' Errorだったら
-                        objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Error
+                        objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
                         Validater.ErrorStatus = Fixed.ERR_STATUS.Numeric
                         Validater.ErrorItem_AUTH_USER_SETTING = Fixed.AUTH_USER_SETTING.PINCode
                         strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
@@ -165,7 +165,7 @@ Namespace Utility
                     '
                     Dim strPinCodeDigit As String = objDeviceInfo.BiometricAuthSetting.PinCodeDigit
                     If strPinCodeDigit.Equals(objUserInfo.AuthUserSetting.PINCode.Length.ToString()) = False Then
-                        objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Error
+                        objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
                         Validater.ErrorStatus = Fixed.ERR_STATUS.StrFixLength
                         Validater.ErrorItem_AUTH_USER_SETTING = Fixed.AUTH_USER_SETTING.PINCode
                         strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
@@ -179,7 +179,7 @@ Namespace Utility
                 'パスワード一致チェック
                 If SecurityValidator(objUserInfo, objSecurity) = False Then
                     Validater.ErrorItem_AUTH_USER_SETTING = Fixed.AUTH_USER_SETTING.Password
-                    objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Error
+                    objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
                     strErrorResource = "Error_PasswordAgreement_Variable"
                     Return False
                 End If
@@ -203,7 +203,7 @@ Namespace Utility
                         Next
                         'Track情報がない場合
                         If blnFind = False Then
-                            objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Error
+                            objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
                             strErrorResource = "ValidateError_TrackNameNoEntry"
                             Return False
                         End If
@@ -238,9 +238,9 @@ Namespace Utility
 
             'ユーザー名重複
             If objUserInfo.AuthUserSetting.ServerName.Equals("") AndAlso Array.BinarySearch(astrUserList, objUserInfo.AuthUserSetting.UserName) > -1 Then
-                ' A repeated name marks the row Duplicate rather than Error. Server users
+                ' A repeated name marks the row OnErrorDuplicate rather than OnError. Server users
                 ' (non-empty ServerName) skip this test.
-                objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Duplicate
+                objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 strErrorResource = "ValidateError_UserNameDuplicated"
                 Return False
             End If
@@ -412,7 +412,7 @@ Namespace Utility
             Dim strErrorResource As String = ""
             Dim intIndex As Integer = 0
             For Each objUserInfo As CUserInfo In objUserCollection
-                If objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add Then
+                If objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     InitLimitValue(objUserInfo.AuthUserSetting, IsMonochrome)
                     '個別チェック
                     Validator(objUserInfo, objSecurity, objAuthSetting, intIndex, objUserCollection, objTrackCollection, blnDoTrackSetting, strErrorResource, objDeviceInfo)
@@ -481,7 +481,7 @@ Namespace Utility
                     InitLimitValue(.Item(intIndex).AuthUserSetting, IsMonochrome)
                     ' Limits are reset on every row, including rows marked Delete, but deleted
                     ' rows are not validated and keep their flag.
-                    If .Item(intIndex).EditFlag <> DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                    If .Item(intIndex).EditFlag <> DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         '個別チェック
                         If Validator(.Item(intIndex), objSecurity, objAuthSetting, intIndex _
                                  , objUserCollection, objTrackCollection _
@@ -493,12 +493,12 @@ Namespace Utility
                                 ' example, indices 5 and up become Add. Any other row is compared
                                 ' with the original at the same index, so rows must keep their
                                 ' positions. A failing row keeps the flag Validator left.
-                                .Item(intIndex).EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
+                                .Item(intIndex).EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
                             Else
                                 If .Item(intIndex).Equals(objOriginalUserCollection.Item(intIndex)) = True Then
-                                    .Item(intIndex).EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.None
+                                    .Item(intIndex).EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
                                 Else
-                                    .Item(intIndex).EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Edit
+                                    .Item(intIndex).EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
                                 End If
                             End If
                         End If
@@ -782,7 +782,7 @@ Namespace Utility
             Dim intMaxCount As Integer = 0
             '-------  「認証カウント」を0にする
             For i As Integer = 0 To objFromData.Count - 1
-                objFromData.Item(i).EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
+                objFromData.Item(i).EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
                 'ユーザーグループの処理を行う
                 InitReferGroupList(objFromData.Item(i))
 

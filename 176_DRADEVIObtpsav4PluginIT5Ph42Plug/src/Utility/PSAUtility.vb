@@ -322,7 +322,7 @@ Namespace Utility
 			' flag drops the server from the list.
 			For Each objICCServerGroupServerInfo As CIccServerGroupServerInfo In objDevice.DeviceDataB02.Authentication.AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList
 				Select Case objICCServerGroupServerInfo.EditFlag
-					Case CEnumDefine.EEditFlag.eEscape, CEnumDefine.EEditFlag.eEdited, CEnumDefine.EEditFlag.eNew
+					Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Appended
 						'保持しておく
 					Case Else
 						Continue For
@@ -341,7 +341,7 @@ Namespace Utility
 				' As with servers, only groups flagged eEscape, eEdited or eNew count as using a
 				' server; groups with any other flag free their servers.
 				Select Case objICCServerGroupInfo.EditFlag
-					Case CEnumDefine.EEditFlag.eEscape, CEnumDefine.EEditFlag.eEdited, CEnumDefine.EEditFlag.eNew
+					Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Appended
 						'保持しておく
 					Case Else
 						Continue For
@@ -397,7 +397,7 @@ Namespace Utility
 			' uses them. Every group flagged eEscape, eEdited or eNew is offered.
 			For Each objServerGroupInfo As CServerGroupInfo In objDevice.DeviceDataB02.Authentication.AuthSetting.ServerGroupSetting.ServerGroupInfoList
 				Select Case objServerGroupInfo.EditFlag
-					Case CEnumDefine.EEditFlag.eEscape, CEnumDefine.EEditFlag.eEdited, CEnumDefine.EEditFlag.eNew
+					Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Appended
 						'保持しておく
 					Case Else
 						Continue For
@@ -485,9 +485,9 @@ Namespace Utility
 				strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
 				Return False
 			ElseIf IsDuplicateServerGroupName(objAuthICCServerGroupInfo, intListIndex, IccServerGroupInfoList) Then
-				' Only the duplicate-name and same-server failures mark the entry eError; the
+				' Only the duplicate-name and same-server failures mark the entry OnError; the
 				' other failures leave EditFlag as it is.
-				objAuthICCServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.eError
+				objAuthICCServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.OnError
 				strErrorResource = "ValidateError_ServerGroupNameDuplicated"
 				' ErrorItem records which field failed, alongside the resource key.
 				Validater.ErrorItem_AUTH_SETTING_AUTHENTICATION_ICC_SERVER_GROUP_INFO = Constant.Fixed.AUTH_SETTING_AUTHENTICATION_ICC_SERVER_GROUP_INFO.ServerGroupName
@@ -498,7 +498,7 @@ Namespace Utility
 				Validater.ErrorItem_AUTH_SETTING_AUTHENTICATION_ICC_SERVER_GROUP_INFO = Constant.Fixed.AUTH_SETTING_AUTHENTICATION_ICC_SERVER_GROUP_INFO.ServerSelect1
 				Return False
 			ElseIf objAuthICCServerGroupInfo.ServerSelect1.Equals(objAuthICCServerGroupInfo.ServerSelect2) Then
-				objAuthICCServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.eError
+				objAuthICCServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.OnError
 				strErrorResource = "ValidateError_BothServerSelectionDuplicated"
 				Validater.ErrorItem_AUTH_SETTING_AUTHENTICATION_ICC_SERVER_GROUP_INFO = Constant.Fixed.AUTH_SETTING_AUTHENTICATION_ICC_SERVER_GROUP_INFO.ServerSelect2
 				Return False

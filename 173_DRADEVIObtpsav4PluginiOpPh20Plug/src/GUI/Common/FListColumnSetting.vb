@@ -1,5 +1,11 @@
+' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined.
+#If IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.MainControl.CListView
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.MainControl.CListView
+#End If
 
 Namespace GUI.Common
     ''' <summary>

@@ -203,8 +203,7 @@ Namespace GUI.Main
             Select Case nodeType
                 Case NodeType.DeviceSystemType, NodeType.DeviceCounterType, _
                      NodeType.AuthAccountType, NodeType.AuthUserType, _
-                     NodeType.AddressRootType, NodeType.AddressSpeedDialType, NodeType.AddressGroupType, _
-                     NodeType.AddressTitleType, NodeType.AddressTextType, NodeType.AddressPageName
+                     NodeType.AddressRootType, NodeType.AddressSpeedDialType, NodeType.AddressGroupType
                     Return True
             End Select
             Return False
@@ -228,12 +227,6 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpAbbrSetting(info, device, m_ParameterInfo)
                 Case NodeType.AddressGroupType
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
-                Case NodeType.AddressTitleType
-                    Return New MdiChild.AddressSetting.MfpTitleSetting(info, device, m_ParameterInfo)
-                Case NodeType.AddressTextType
-                    Return New MdiChild.AddressSetting.MfpTextSetting(info, device, m_ParameterInfo)
-                Case NodeType.AddressPageName
-                    Return New MdiChild.AddressSetting.MfpPageNameSetting(info, device, m_ParameterInfo)
             End Select
             Return Nothing
         End Function

@@ -364,8 +364,8 @@ Partial Public Class MfpGroupSetting
                     EditFlag = Me.GetOriginalInfo(intIndex).EditFlag
 
                     ' If the edit matches the baseline, the entry gets the baseline's flag back,
-                    ' so an edit that is undone shows as unchanged. Otherwise Equal becomes
-                    ' Modified and Lost becomes Add. Any other baseline flag keeps the flag the
+                    ' so an edit that is undone shows as unchanged. Otherwise Registered becomes
+                    ' Modified and NotRegistered becomes Appended. Any other baseline flag keeps the flag the
                     ' dialog returned.
                     If .EditGroupAbbr.Equals(Me.GetOriginalInfo(intIndex)) Then
 
@@ -373,10 +373,10 @@ Partial Public Class MfpGroupSetting
                     Else
 
                         Select Case EditFlag
-                            Case CEnumDefine.EEditFlag.Equal
+                            Case CEnumDefine.EEditFlag.Registered
                                 .EditGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Modified
-                            Case CEnumDefine.EEditFlag.Lost
-                                .EditGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Add
+                            Case CEnumDefine.EEditFlag.NotRegistered
+                                .EditGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Appended
                         End Select
                     End If
 
@@ -447,10 +447,10 @@ Partial Public Class MfpGroupSetting
                     Else
 
                         Select Case EditFlag
-                            Case CEnumDefine.EEditFlag.Equal
+                            Case CEnumDefine.EEditFlag.Registered
                                 objGroupAbbrClone.EditFlag = CEnumDefine.EEditFlag.Modified
-                            Case CEnumDefine.EEditFlag.Lost
-                                objGroupAbbrClone.EditFlag = CEnumDefine.EEditFlag.Add
+                            Case CEnumDefine.EEditFlag.NotRegistered
+                                objGroupAbbrClone.EditFlag = CEnumDefine.EEditFlag.Appended
                         End Select
                     End If
                     Me.GetObject(intGroupAbbrNoIndex) = objGroupAbbrClone
@@ -514,14 +514,14 @@ Partial Public Class MfpGroupSetting
 
                 Else
                     ' 即時削除可能なデータの編集は不可
-                    If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Delete Then
+                    If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Deleted Then
                         Me.SetEnabledEditButton(False)
                     Else
                         Me.SetEnabledEditButton(True)
                     End If
                     Me.SetEnabledDeleteButton(False)
                     Me.SetEnabledCopyButton(False)
-                    If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Delete Then
+                    If SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Deleted Then
                         Me.SetEnabledPasteButton(False)
                     Else
                         Me.SetEnabledPasteButton(Me.IsExistCopyData(objDataEmptyUnder))
@@ -787,12 +787,12 @@ Partial Public Class MfpGroupSetting
                 objGroupAbbr = Me.SelectedObject(i)
                 ' フラグが既存データであれば変更
                 Select Case objGroupAbbr.EditFlag
-                    Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Equal
-                        objGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Delete
-                    Case CEnumDefine.EEditFlag.Add
-                        objGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Lost
-                    Case CEnumDefine.EEditFlag.Unknown, CEnumDefine.EEditFlag.Invalid
-                        objGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Lost
+                    Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
+                        objGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Deleted
+                    Case CEnumDefine.EEditFlag.Appended
+                        objGroupAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered
+                    Case CEnumDefine.EEditFlag.OnErrorDuplicate, CEnumDefine.EEditFlag.OnError
+                        objGroupAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered
                 End Select
 
                 objGroupAbbr.SetDefault(False)
@@ -899,8 +899,8 @@ Partial Public Class MfpGroupSetting
             ' the same clipboard entry can be pasted again.
             m_DeviceInfo.DeviceData.Address.GroupAbbrCollection.Item(objIndex) = myGroupAbbrCopyCollection.Item(i).Copy
 
-            ' Every pasted slot is marked Add, whatever flag the slot had before.
-            m_DeviceInfo.DeviceData.Address.GroupAbbrCollection.Item(objIndex).EditFlag = CEnumDefine.EEditFlag.Add
+            ' Every pasted slot is marked Appended, whatever flag the slot had before.
+            m_DeviceInfo.DeviceData.Address.GroupAbbrCollection.Item(objIndex).EditFlag = CEnumDefine.EEditFlag.Appended
             ' The pasted copy carries its source's group number, so the target slot's number is
             ' put back. This keeps the row tag, the slot number and the collection position in
             ' agreement.

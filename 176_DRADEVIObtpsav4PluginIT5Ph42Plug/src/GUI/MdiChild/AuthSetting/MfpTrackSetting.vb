@@ -268,7 +268,7 @@ Namespace GUI.MdiChild.AuthSetting
 
                 Dim objFEdit As New Track.FEdit(m_ParameterInfo, m_DeviceInfo, True)
                 objNewTrackInfo.IsDisplayValue = False
-                objNewTrackInfo.EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Empty
+                objNewTrackInfo.EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 With objFEdit
                     ' A new department is offered the index one past the last row.
                     .ListIndex = lstTrack.Items.Count
@@ -277,7 +277,7 @@ Namespace GUI.MdiChild.AuthSetting
                     .TrackBoxCount = 0
 
                     If .ShowDialog = DialogResult.OK Then
-                        .EditTrackInfo.EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
+                        .EditTrackInfo.EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
                         .EditTrackInfo.IsDisplayValue = True
                         m_DeviceInfo.DeviceData.Authentication.TrackCollection.Add(.EditTrackInfo)
                         intLine = GetDataCount()
@@ -384,13 +384,13 @@ Namespace GUI.MdiChild.AuthSetting
                                                 m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Security, _
                                                 objTrackInfo, intIndex, _
                                                 m_DeviceInfo.DeviceData.Authentication.TrackCollection, mErrMesg) = False Then
-                        objTrackInfo.EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Error1
+                        objTrackInfo.EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
                     ElseIf intIndex + 1 > GetOriginalCollection.Count Then
-                        objTrackInfo.EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
+                        objTrackInfo.EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
                     ElseIf objTrackInfo.Equals(GetOriginalInfo(intIndex)) Then
-                        objTrackInfo.EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Normal
+                        objTrackInfo.EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
                     Else
-                        objTrackInfo.EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Update
+                        objTrackInfo.EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
 
                 End With
@@ -469,7 +469,7 @@ Namespace GUI.MdiChild.AuthSetting
                 If Me(intIndex).IsError = True Then
                     objNewTrackInfo = New Global.DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CTrackInfo()
                     objNewTrackInfo.SetDefault()
-                ElseIf Me(intIndex).EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add Then
+                ElseIf Me(intIndex).EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     objNewTrackInfo = New Global.DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CTrackInfo()
                     objNewTrackInfo.SetDefault()
                 Else
@@ -485,11 +485,11 @@ Namespace GUI.MdiChild.AuthSetting
                     ' This uses the same Add, Normal and Update rule as SetList. A row that was
                     ' added earlier in the session and matches nothing keeps the Add flag.
                     If intIndex + 1 > GetOriginalCollection.Count Then
-                        .EditTrackInfo.EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
+                        .EditTrackInfo.EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
                     ElseIf .EditTrackInfo.Equals(GetOriginalInfo(intIndex)) Then
-                        .EditTrackInfo.EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Normal
+                        .EditTrackInfo.EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
                     Else
-                        .EditTrackInfo.EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Update
+                        .EditTrackInfo.EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
 
                     Me(intIndex) = .EditTrackInfo()
@@ -545,10 +545,10 @@ Namespace GUI.MdiChild.AuthSetting
                         If .UserBoxList(index).TrackID.Equals(objTrack.TrackSetting.TrackID) Then
                             If .UserBoxList(index).ComInf.BoxAttribute.Attribute = "Group" Then
                                 If BoxOption = "Delete" Then
-                                    .UserBoxList(index).EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete
+                                    .UserBoxList(index).EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ret = True
                                 ElseIf BoxOption = "Public" Then
-                                    .UserBoxList(index).EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Update
+                                    .UserBoxList(index).EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
                                     .UserBoxList(index).ComInf.BoxAttribute.Attribute = "Public"
                                     .UserBoxList(index).CreateInf.UserName = ""
                                     ret = True
@@ -629,7 +629,7 @@ Namespace GUI.MdiChild.AuthSetting
                             lstTrack.Items(intIndex).Selected = False
                             lstTrack.Items(intIndex).Remove()
                         Else
-                            .EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete
+                            .EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
                             .TrackSetting.TrackID = strTrackID
                             ' When no box dialog was shown, boxes default to becoming public.
                             If sBoxOption = String.Empty Then
@@ -806,7 +806,7 @@ Namespace GUI.MdiChild.AuthSetting
             For Each objListViewItem In lstTrack.SelectedItems
                 objTrackInfo = Me(GetObjectIndex(objListViewItem))
                 Select Case objTrackInfo.EditFlag
-                    Case v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Error1, v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Error2
+                    Case v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError, v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                         Return True
                 End Select
             Next
@@ -1160,12 +1160,12 @@ Namespace GUI.MdiChild.AuthSetting
                             ' a collection of 7 becomes 8 and the ID becomes "8". An overwritten
                             ' slot keeps its existing TrackID.
                             strStatus = m_DeviceInfo.DeviceData.Authentication.TrackCollection.Count.ToString
-                            intEditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
+                            intEditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
 
                         Else
                             intDeviceIndex = intInsertIndex
                             strStatus = .Item(intDeviceIndex).TrackSetting.TrackID
-                            intEditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Update
+                            intEditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
                             .Item(intDeviceIndex) = objPasteItem(i).Copy
                         End If
 
@@ -1183,7 +1183,7 @@ Namespace GUI.MdiChild.AuthSetting
                                                      m_DeviceInfo.DeviceData.Authentication.TrackCollection, strErrorMess) = False Then
                             ' A pasted department that fails validation stays in the collection,
                             ' flagged Error1.
-                            .Item(intDeviceIndex).EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Error1
+                            .Item(intDeviceIndex).EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
                         End If
 
                     End With
@@ -1279,17 +1279,17 @@ Namespace GUI.MdiChild.AuthSetting
                                     ' CInt throws on a non-numeric AuthNo. The Try has no Catch,
                                     ' so the exception leaves this method.
                                     objOriginal = m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(.AuthUserSetting.AuthNo)).Copy
-                                    If .EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Normal Then
+                                    If .EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered Then
 
                                         ' A Normal user becomes Update only if it now differs from
                                         ' its original. An Update user goes back to Normal when it
                                         ' matches again.
                                         If objOriginal Is Nothing OrElse .Equals(objOriginal) Then Exit Try
-                                        .EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Update
+                                        .EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
                                     Else
 
-                                        If .EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Update AndAlso (Not objOriginal Is Nothing) AndAlso .Equals(objOriginal) Then
-                                            .EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Normal
+                                        If .EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified AndAlso (Not objOriginal Is Nothing) AndAlso .Equals(objOriginal) Then
+                                            .EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                         End If
                                     End If

@@ -378,7 +378,7 @@ Partial Public Class MfpUserSetting
                 .UserBoxCount = 0
 
                 If .ShowDialog() = DialogResult.OK Then
-                    .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Add
+                    .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended
 
                     .EditUserInfo.IsDisplayValue = True
 
@@ -579,19 +579,19 @@ Partial Public Class MfpUserSetting
                 , m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting) = False Then
 
                 'レジストレーションエラーの場合編集できない
-                objUserInfo.EditFlag = CEnumDefine.EEditFlag.Error
+                objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnError
             Else
 
                 ' An index past the original collection means the user did not exist on the
                 ' device, so it stays an addition.
                 If intObjectIndex + 1 > GetOriginalCollection.Count Then
-                    objUserInfo.EditFlag = CEnumDefine.EEditFlag.Add
+                    objUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended
                 ElseIf objUserInfo.Equals(GetOriginalInfo(intObjectIndex)) Then
                     'For IDM_PS_40_02
                     'For IDM_PS_40_05
-                    objUserInfo.EditFlag = CEnumDefine.EEditFlag.Edited
+                    objUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified
                 Else
-                    objUserInfo.EditFlag = CEnumDefine.EEditFlag.None
+                    objUserInfo.EditFlag = CEnumDefine.EEditFlag.Registered
                 End If
             End If
         Next
@@ -741,7 +741,7 @@ Partial Public Class MfpUserSetting
                 oData = New CUserInfo
                 oData.SetDefault()
 
-            ElseIf GetObject(intIndex).EditFlag = CEnumDefine.EEditFlag.Add Then
+            ElseIf GetObject(intIndex).EditFlag = CEnumDefine.EEditFlag.Appended Then
 
                 oData = New CUserInfo
                 oData.SetDefault()
@@ -758,13 +758,13 @@ Partial Public Class MfpUserSetting
                                     m_ParameterInfo.IsAuthTypeServer(m_DeviceInfo, False))
             If .ShowDialog() = DialogResult.OK Then
                 If intIndex + 1 > Me.GetOriginalCollection.Count Then
-                    .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Add
+                    .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended
                 ElseIf .EditUserInfo.Equals(Me.GetOriginalInfo(intIndex)) Then
                     'For IDM_PS_40_02
                     'For IDM_PS_40_05
-                    .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Edited
+                    .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified
                 Else
-                    .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.None
+                    .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Registered
                 End If
                 'For IDM_PS_40_02
                 'For IDM_PS_40_05
@@ -853,11 +853,11 @@ Partial Public Class MfpUserSetting
                     If BoxInfo.UserBoxList(i).ComInf.BoxAttribute.Attribute = "Private" Then
                         If BoxOption = "Delete" Then
 
-                            BoxInfo.UserBoxList(i).EditFlag = CEnumDefine.EEditFlag.Delete
+                            BoxInfo.UserBoxList(i).EditFlag = CEnumDefine.EEditFlag.Deleted
                             blnUserBoxEdit = True
                         ElseIf BoxOption = "Public" Then
 
-                            BoxInfo.UserBoxList(i).EditFlag = CEnumDefine.EEditFlag.None
+                            BoxInfo.UserBoxList(i).EditFlag = CEnumDefine.EEditFlag.Registered
                             BoxInfo.UserBoxList(i).ComInf.BoxAttribute.Attribute = "Public"
                             BoxInfo.UserBoxList(i).CreateInf.UserName = ""
                             blnUserBoxEdit = True
@@ -942,7 +942,7 @@ Partial Public Class MfpUserSetting
 
             Dim objOriginalUser As CUserInfo = GetOriginalInfo(SelectedObjectIndex(j))
             With objUser
-                '　追加データである場合（EEditFlag.Add）　またはコピーである場合（Copy）
+                '　追加データである場合（EEditFlag.Appended）　またはコピーである場合（Copy）
                 '　　該当データの削除を行う。
                 '　追加データでなければ（Copy以外）
                 '　　●	編集ステータスを「削除候補（EEditFlag.DeleteReqestion）」に を編集する。
@@ -959,7 +959,7 @@ Partial Public Class MfpUserSetting
                     lstUser.Items(i).Selected = False
                     lstUser.Items(i).Remove()
                 Else
-                    .EditFlag = CEnumDefine.EEditFlag.Delete
+                    .EditFlag = CEnumDefine.EEditFlag.Deleted
                     .AuthUserSetting.AuthNo = AuthNo
                     ' When no box dialog was shown, no selected user owns boxes, and "Public" is
                     ' recorded as the box operation.
@@ -1171,9 +1171,9 @@ Partial Public Class MfpUserSetting
     Private Function isSelectedErrorData() As Boolean
         For Each item As ListViewItem In lstUser.SelectedItems
             Select Case GetObject(GetObjectIndex(item)).EditFlag
-                Case CEnumDefine.EEditFlag.Error
+                Case CEnumDefine.EEditFlag.OnError
                     Return True
-                Case CEnumDefine.EEditFlag.Incoherence
+                Case CEnumDefine.EEditFlag.OnError
                     Return True
             End Select
         Next
@@ -1559,14 +1559,14 @@ Partial Public Class MfpUserSetting
                         ' An appended user gets the collection count after the add as its AuthNo.
                         ' For example, 10 users become 11 and the new user gets "11".
                         strAuthNo = (m_DeviceInfo.DeviceData.Authentication.UserCollection.Count).ToString
-                        editFlag = CEnumDefine.EEditFlag.Add
+                        editFlag = CEnumDefine.EEditFlag.Appended
                     End If
                 Else
                     ' An overwritten row keeps the AuthNo it already had and is flagged None. Only
                     ' the pasted settings replace it.
                     intFromIndex = intCopyIndex
                     strAuthNo = .Item(intFromIndex).AuthUserSetting.AuthNo
-                    editFlag = CEnumDefine.EEditFlag.None
+                    editFlag = CEnumDefine.EEditFlag.Registered
                     .Item(intFromIndex) = objPasteCollection.Item(i).Copy
                 End If
 
@@ -1586,7 +1586,7 @@ Partial Public Class MfpUserSetting
                     , m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting) Then
 
                     'レジストレーションエラーの場合編集できない
-                    .Item(intFromIndex).EditFlag = CEnumDefine.EEditFlag.Error
+                    .Item(intFromIndex).EditFlag = CEnumDefine.EEditFlag.OnError
                 End If
 
             End With
@@ -1735,7 +1735,7 @@ Partial Public Class MfpUserSetting
                         objUserInfo.UserAuthData.CardType = strCardType
                         objUserInfo.UserAuthData.DeviceAuthMethod = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod
                         If Not GetOriginalInfo(GetObjectIndex(objItem)).Equals(objUserInfo) Then
-                            objUserInfo.EditFlag = CEnumDefine.EEditFlag.None
+                            objUserInfo.EditFlag = CEnumDefine.EEditFlag.Registered
                         End If
                         GetObject(GetObjectIndex(objItem)) = objUserInfo
                     End If

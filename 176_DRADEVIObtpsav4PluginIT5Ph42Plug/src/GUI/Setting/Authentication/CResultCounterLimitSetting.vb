@@ -445,10 +445,10 @@ Namespace GUI.Setting.Authentication
                         End With
                     End With
                     '何れかが更新されていたらEditFlagを0にしておく
-                    If (blnUpdateTotal OrElse blnUpdateColor OrElse blnUpdateBw) AndAlso .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Update Then
+                    If (blnUpdateTotal OrElse blnUpdateColor OrElse blnUpdateBw) AndAlso .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         ' Only an Update flag is reset to None. Any other EditFlag is kept, and
                         ' nothing changes when no kind was updated.
-                        .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.None
+                        .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
                     End If
                 End If
             End With
@@ -497,8 +497,8 @@ Namespace GUI.Setting.Authentication
                         End With
                     End With
                     '何れかが更新されていたらEditFlagを0にしておく
-                    If (blnUpdateTotal OrElse blnUpdateColor OrElse blnUpdateBw) AndAlso .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Update Then
-                        .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.None
+                    If (blnUpdateTotal OrElse blnUpdateColor OrElse blnUpdateBw) AndAlso .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified Then
+                        .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
                     End If
                 End If
             End With
@@ -560,12 +560,12 @@ Namespace GUI.Setting.Authentication
             ' Entries flagged Delete are skipped, so a counter clear is never requested for them.
             With objTrackInfo
                 '変更対象でない場合や、変更が無い場合は処理を行わない
-                If .IsEntry AndAlso .EditFlag <> DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If .IsEntry AndAlso .EditFlag <> DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     'boxカウンター値クリア設定時にcounterclearフラグをtrueにする
                     .IsExecuteCounterClear = True
                     '何も変更が無ければEditFlagを0にしておく
-                    If .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Update Then
-                        .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.None
+                    If .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified Then
+                        .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
                     End If
                 End If
             End With
@@ -581,11 +581,11 @@ Namespace GUI.Setting.Authentication
             ' The rules are the same as UpdateCounterClearSettingTrack, applied to a user entry.
             With objUserInfo
                 '変更対象でない場合や、変更が無い場合は処理を行わない
-                If .IsEntry AndAlso .EditFlag <> DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If .IsEntry AndAlso .EditFlag <> DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     'boxカウンター値クリア設定時にcounterclearフラグをtrueにする
                     .IsExecuteCounterClear = True
-                    If .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Update Then
-                        .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.None
+                    If .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified Then
+                        .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
                     End If
                 End If
             End With

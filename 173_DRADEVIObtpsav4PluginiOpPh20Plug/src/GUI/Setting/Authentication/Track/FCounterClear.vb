@@ -1,4 +1,11 @@
+' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined: its names and device data are V6.1.3's (MfpData).
+#If IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
+#End If
 
 Namespace GUI.Setting.Authentication.Track
     ''' <summary>
@@ -14,7 +21,7 @@ Namespace GUI.Setting.Authentication.Track
         Friend btnOK As New Button With {.Name = "btnOK", .Left = 180, .Top = 8, .Width = 88, .DialogResult = DialogResult.OK}
         Friend btnCancel As New Button With {.Name = "btnCancel", .Left = 276, .Top = 8, .Width = 88, .DialogResult = DialogResult.Cancel}
 
-        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV34.CDevice, ByVal _Result As CResultCounterLimitSetting)
+        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As MfpData.CDevice, ByVal _Result As CResultCounterLimitSetting)
             Me.Name = "FCounterClear"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
             Me.ClientSize = New Drawing.Size(380, 100)

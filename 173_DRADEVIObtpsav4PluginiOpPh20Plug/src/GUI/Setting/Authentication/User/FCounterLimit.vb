@@ -1,4 +1,11 @@
+' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined: its names and device data are V6.1.3's (MfpData).
+#If IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
+#End If
 
 Namespace GUI.Setting.Authentication.User
     ''' <summary>
@@ -26,7 +33,7 @@ Namespace GUI.Setting.Authentication.User
         Private myParameterInfo As CParameterInfo
         Private myResult As CResultCounterLimitSetting
 
-        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV34.CDevice, ByVal _Result As CResultCounterLimitSetting)
+        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As MfpData.CDevice, ByVal _Result As CResultCounterLimitSetting)
             myParameterInfo = _ParameterInfo
             myResult = _Result
             Me.Name = "FCounterLimit"

@@ -106,9 +106,9 @@ Public Class UCtlIconListAddress
             ' NORMAL entry shows the blank icon whatever its send mode, so only other edit states
             ' reach the send-mode check.
             Select Case .EditFlag
-                Case EEditFlag.DELETE
+                Case EEditFlag.Deleted
                     strImageIndex = IMAGE_INDEX_DELETE
-                Case EEditFlag.NORMAL
+                Case EEditFlag.Registered
                     strImageIndex = IMAGE_INDEX_NO_ENTRY
                 Case Else
                     Select Case .WhatIsMySendMode()
@@ -160,9 +160,9 @@ Public Class UCtlIconListAddress
         With objGroupAbbr
 
             Select Case .EditFlag
-                Case EEditFlag.DELETE
+                Case EEditFlag.Deleted
                     strImageIndex = IMAGE_INDEX_DELETE
-                Case EEditFlag.NORMAL
+                Case EEditFlag.Registered
                     strImageIndex = IMAGE_INDEX_NO_ENTRY
                 ' The send mode is not read here, so every group that is neither deleted nor
                 ' NORMAL gets the same group icon.
@@ -185,9 +185,9 @@ Public Class UCtlIconListAddress
         With objProgramKey
 
             Select Case .EditFlag
-                Case EEditFlag.DELETE
+                Case EEditFlag.Deleted
                     strImageIndex = IMAGE_INDEX_DELETE
-                Case EEditFlag.NORMAL
+                Case EEditFlag.Registered
                     strImageIndex = IMAGE_INDEX_NO_ENTRY
                 Case Else
                     ' Unlike single entries, Abbr and Group send modes get their own program icons

@@ -51,9 +51,9 @@ Partial Public Class UCtlIconListAuth
         Dim intImageIndex As Integer = IMAGE_INDEX_NO_ENTRY
 
         Select Case objTrackInfo.EditFlag
-            Case CEnumDefine.EEditFlag.eDelete
+            Case CEnumDefine.EEditFlag.Deleted
                 intImageIndex = IMAGE_INDEX_DELETE
-            Case CEnumDefine.EEditFlag.eEdit
+            Case CEnumDefine.EEditFlag.NotRegistered
                 intImageIndex = IMAGE_INDEX_NO_ENTRY
             Case Else
                 intImageIndex = IMAGE_INDEX_Track
@@ -62,15 +62,15 @@ Partial Public Class UCtlIconListAuth
     End Function
 
     ''' <summary>
-    ''' Same rules as the track overload, with the user icon for any other flag, eNoDisp included.
+    ''' Same rules as the track overload, with the user icon for any other flag, EmptyPacketFilterData included.
     ''' </summary>
     Public Shared Function GetImageIndex(ByVal objUserInfo As CUserInfo) As Integer
         Dim intImageIndex As Integer = IMAGE_INDEX_NO_ENTRY
 
         Select Case objUserInfo.EditFlag
-            Case CEnumDefine.EEditFlag.eDelete
+            Case CEnumDefine.EEditFlag.Deleted
                 intImageIndex = IMAGE_INDEX_DELETE
-            Case CEnumDefine.EEditFlag.eEdit
+            Case CEnumDefine.EEditFlag.NotRegistered
                 intImageIndex = IMAGE_INDEX_NO_ENTRY
             Case Else
                 intImageIndex = IMAGE_INDEX_User
@@ -83,9 +83,9 @@ Partial Public Class UCtlIconListAuth
 
         With objAuthenticationServerInfo
             Select Case .EditFlag
-                Case CEnumDefine.EEditFlag.eDelete
+                Case CEnumDefine.EEditFlag.Deleted
                     intImageIndex = IMAGE_INDEX_DELETE
-                Case CEnumDefine.EEditFlag.eEdit
+                Case CEnumDefine.EEditFlag.NotRegistered
                     intImageIndex = IMAGE_INDEX_NO_ENTRY
                 Case Else
                     ' This is reached only for entries that are neither deleted nor being edited.
@@ -93,7 +93,7 @@ Partial Public Class UCtlIconListAuth
                     Select Case .WhatIsMyServerType()
                         Case CEnumDefine.AuthServerType.ActiveDirectory
                             intImageIndex = IMAGE_INDEX_ActiveDirectory
-                        Case CEnumDefine.AuthServerType.NTLMv1
+                        Case CEnumDefine.AuthServerType.Ntlm
                             intImageIndex = IMAGE_INDEX_NTLMv1
                         Case CEnumDefine.AuthServerType.NTLMv2
                             intImageIndex = IMAGE_INDEX_NTLMv2
@@ -112,11 +112,11 @@ Partial Public Class UCtlIconListAuth
         Dim intImageIndex As Integer = IMAGE_INDEX_NO_ENTRY
 
         Select Case objAddressRangeInfo.EditFlag
-            Case CEnumDefine.EEditFlag.eDelete
+            Case CEnumDefine.EEditFlag.Deleted
                 intImageIndex = IMAGE_INDEX_DELETE
-            ' Here eNoDisp also maps to the no-entry index. The track, user and server overloads
-            ' send eNoDisp to their kind icon instead.
-            Case CEnumDefine.EEditFlag.eEdit, CEnumDefine.EEditFlag.eNoDisp
+            ' Here EmptyPacketFilterData also maps to the no-entry index. The track, user and server overloads
+            ' send EmptyPacketFilterData to their kind icon instead.
+            Case CEnumDefine.EEditFlag.NotRegistered, CEnumDefine.EEditFlag.EmptyPacketFilterData
                 intImageIndex = IMAGE_INDEX_NO_ENTRY
             Case Else
                 intImageIndex = IMAGE_INDEX_PacketFiltering
@@ -127,15 +127,15 @@ Partial Public Class UCtlIconListAuth
 
     ''' <summary>
     ''' For callers holding only a flag, this gives the same mapping as the address-range overload.
-    ''' Any flag other than eDelete, eEdit and eNoDisp gets the packet-filtering icon.
+    ''' Any flag other than Deleted, NotRegistered and EmptyPacketFilterData gets the packet-filtering icon.
     ''' </summary>
     Public Shared Function GetImageIndex(ByVal objEditFlag As CEnumDefine.EEditFlag) As Integer
         Dim intImageIndex As Integer = IMAGE_INDEX_NO_ENTRY
 
         Select Case objEditFlag
-            Case CEnumDefine.EEditFlag.eDelete
+            Case CEnumDefine.EEditFlag.Deleted
                 intImageIndex = IMAGE_INDEX_DELETE
-            Case CEnumDefine.EEditFlag.eEdit, CEnumDefine.EEditFlag.eNoDisp
+            Case CEnumDefine.EEditFlag.NotRegistered, CEnumDefine.EEditFlag.EmptyPacketFilterData
                 intImageIndex = IMAGE_INDEX_NO_ENTRY
             Case Else
                 intImageIndex = IMAGE_INDEX_PacketFiltering

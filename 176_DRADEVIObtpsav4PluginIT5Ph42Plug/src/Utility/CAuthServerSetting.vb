@@ -1,0 +1,29 @@
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+
+Namespace Utility
+    ''' <summary>
+    ''' The authentication servers' tree state (the server group setting's own edit and error state) and their list columns.
+    ''' </summary>
+    Public Class CAuthServerSetting
+
+        Public Shared Function IsEdited(ByVal objSetting As DataObjectV613.Device.UserAuth.Parameter.CServerGroupSetting) As Boolean
+            Return objSetting.IsEdited()
+        End Function
+
+        Public Shared Function IsError(ByVal objSetting As DataObjectV613.Device.UserAuth.Parameter.CServerGroupSetting) As Boolean
+            Return objSetting.IsError()
+        End Function
+
+        Public Shared Function CreateListColumns() As CListView.CListColumnCollection
+            Dim objListColumnCollection As New CListView.CListColumnCollection
+            With objListColumnCollection
+                .Add(New CListView.CListColumn(0, CResource.GetResource("ListColumn_Status", "", ""), 65, HorizontalAlignment.Left, True))
+                .Add(New CListView.CListColumn(1, CResource.GetResource("ListColumn_No", "", ""), 40, HorizontalAlignment.Center, True))
+                .Add(New CListView.CListColumn(2, CResource.GetResource("ListColumn_DomainName", "", ""), 100, HorizontalAlignment.Left, True))
+                .Add(New CListView.CListColumn(3, CResource.GetResource("ListColumn_ServerType", "", ""), -2, HorizontalAlignment.Left, True))
+            End With
+            Return objListColumnCollection
+        End Function
+
+    End Class
+End Namespace
