@@ -118,5 +118,14 @@ Namespace MainControl
 
         End Function
 
+
+        ''' <summary>
+        ''' The device data of a new local file: the SdkLib's factory defaults for the device of the
+        ''' management info (its name, address, model and versions).
+        ''' </summary>
+        Private Shared Function createNewDeviceData(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _HelpFolderPath As String) As CDevice
+            Return SdkLibV613.ComSequence.CLocalFileConctol.createNewDeviceData(_DeviceManagementInfo)
+        End Function
+
     End Class
 End Namespace

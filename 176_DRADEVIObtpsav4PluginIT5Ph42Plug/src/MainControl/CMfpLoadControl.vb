@@ -208,7 +208,7 @@ Namespace MainControl
                     If m_Reload = False Then
                         Select Case m_LastError
                             ' In this path both NONE and CANCEL suppress the message box.
-                            Case CSdkSequence.ESDKLIBERROR.NONE, CSdkSequence.ESDKLIBERROR.CANCEL
+                            Case CSdkSequence.ESDKLIBERROR.NO_ERROR, CSdkSequence.ESDKLIBERROR.USER_CANCEL
                                 ' 何もしない
                             Case Else
                                 ' エラーメッセージを表示する
@@ -239,7 +239,7 @@ Namespace MainControl
             ' When the file cannot be read, neither the result nor the error is changed.
             If m_Device IsNot Nothing Then
                 m_LoadResult = True
-                m_LastError = CSdkSequence.ESDKLIBERROR.NONE
+                m_LastError = CSdkSequence.ESDKLIBERROR.NO_ERROR
             End If
         End Sub
 
@@ -252,7 +252,7 @@ Namespace MainControl
                 ' The error is reset before each attempt, so only CANCEL below stays silent. A
                 ' failure that still reports NONE shows the load error message, unlike the
                 ' CLoadController path.
-                m_LastError = CSdkSequence.ESDKLIBERROR.NONE
+                m_LastError = CSdkSequence.ESDKLIBERROR.NO_ERROR
                 mfpLoad = New CDetailInfoLoadSequence(m_LogFolderPath, m_DataFolderPath, m_IT5Ph42Plugin.CryptoKey, bExecuteOIDSearch, blnExecuteSCSearach, m_Reload)
                 mfpLoad.SysOID_Collection = m_IT5Ph42Plugin.TargetDeviceKeyCollection
                 mfpLoad.DeviceManagementInfo = m_DeviceManagementInfo
@@ -275,7 +275,7 @@ Namespace MainControl
 
                     If m_Reload = False Then
                         Select Case m_LastError
-                            Case CSdkSequence.ESDKLIBERROR.CANCEL
+                            Case CSdkSequence.ESDKLIBERROR.USER_CANCEL
                                 ' 何もしない
                             Case Else
                                 ' エラーメッセージを表示する
@@ -348,7 +348,7 @@ Namespace MainControl
                 Try
                     '2016/07/20  フォルダ内削除
                     Dim capa As String()
-                    m_LastError = CSdkSequence.ESDKLIBERROR.NONE
+                    m_LastError = CSdkSequence.ESDKLIBERROR.NO_ERROR
                     Dim mfpLoad As New CDetailInfoLoadSequence(m_LogFolderPath, m_DataFolderPath, m_IT5Ph42Plugin.CryptoKey, Not m_Reload, Not m_Reload, m_Reload)
                     mfpLoad.DeviceManagementInfo = m_DeviceManagementInfo
                     mfpLoad.Parent = m_Parent
@@ -386,7 +386,7 @@ Namespace MainControl
                 ' extraction or cleanup are swallowed by the Catch above and do not change the
                 ' result.
                 m_LoadResult = True
-                m_LastError = CSdkSequence.ESDKLIBERROR.NONE
+                m_LastError = CSdkSequence.ESDKLIBERROR.NO_ERROR
             Else
                 m_LoadResult = False
             End If

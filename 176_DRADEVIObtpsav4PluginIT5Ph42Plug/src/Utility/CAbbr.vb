@@ -359,7 +359,7 @@ Public Class CAbbr
         Next
 
         ' Search keys are converted only outside the standard market area.
-        If objMyDeviceInfo.WhatIsMyMarketArea <> MarketAreaType.StandardModel Then
+        If objMyDeviceInfo.WhatIsMyMarketArea <> MarketAreaType.Japan Then
             ConvertItemData(objMyData)
         End If
 
@@ -409,7 +409,7 @@ Public Class CAbbr
                         ' ones.
                         If .IsEntry Or .IsError Then 'チェックの漏れ修正 2020/01/23
                             '2モードの場合はグループ解除、アドレスは削除しない
-                            If Not NewGroupType = SendGroupType.InputBoth AndAlso Not .WhatIsMySendGroup = NewGroupType Then
+                            If Not NewGroupType = SendGroupType.DoNotCare AndAlso Not .WhatIsMySendGroup = NewGroupType Then
                                 'アドレス削除
                                 intPos = -1
                                 intMemberCount = .AbbrNoList.Count
@@ -443,7 +443,7 @@ Public Class CAbbr
                 'プログラムキーの削除
                 For Each objProgramKey As DataObjectV613.Device.Address.CProgramKey In objProgramKeyCollection
                     If objProgramKey.IsEntry Or objProgramKey.IsError Then 'チェックの漏れ修正 2020/01/23
-                        If Not NewGroupType = SendGroupType.InputBoth AndAlso Not objProgramKey.WhatIsMySendGroup = NewGroupType Then
+                        If Not NewGroupType = SendGroupType.DoNotCare AndAlso Not objProgramKey.WhatIsMySendGroup = NewGroupType Then
                             ' Only program keys that point at a speed-dial number can refer to
                             ' this entry.
                             If objProgramKey.WhatIsMySendMode = SendModeType.Abbr Then
@@ -471,27 +471,27 @@ Public Class CAbbr
     Private Shared Function GetSendGroupType(strSendMode As String) As SendGroupType
         Select Case strSendMode
             Case "Email"
-                Return SendGroupType.InputBoth
+                Return SendGroupType.DoNotCare
             Case "Ftp"
-                Return SendGroupType.Ftp
+                Return SendGroupType.Scan
             Case "Smb"
-                Return SendGroupType.Ftp
+                Return SendGroupType.Scan
             Case "Fax"
                 Return SendGroupType.Fax
             Case "Box"
-                Return SendGroupType.InputBoth
+                Return SendGroupType.DoNotCare
             Case "Ifax"
-                Return SendGroupType.InputBoth
+                Return SendGroupType.DoNotCare
             Case "Abbr"
-                Return SendGroupType.InputBoth
+                Return SendGroupType.DoNotCare
             Case "GroupAbbr"
-                Return SendGroupType.InputBoth
+                Return SendGroupType.DoNotCare
             Case "UniversalSend"
-                Return SendGroupType.InputBoth
+                Return SendGroupType.DoNotCare
             Case "None"
-                Return SendGroupType.InputBoth
+                Return SendGroupType.DoNotCare
             Case "" '空のデータが存在した場合の対応
-                Return SendGroupType.InputBoth
+                Return SendGroupType.DoNotCare
             Case "SipFax"
             Case "IPAddressFax"
 

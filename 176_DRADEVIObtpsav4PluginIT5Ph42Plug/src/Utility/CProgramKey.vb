@@ -95,7 +95,7 @@ Namespace Utility
                 If blnDoSendTypeNoneCheck Then
                     ' An A3_C target with scan settings disabled is rejected before any send-mode
                     ' rule runs.
-                    If objProgramKey.WhatIsMyTargetModel() = CEnumDefine.TargetModelType.A3_C Then
+                    If objProgramKey.WhatIsMyTargetModel() = CEnumDefine.TargetModelType.Color Then
                         If Not objProgramKey.IsEnableScanSetting Then
                             Validater.ErrorItem_ABBR = Constant.Fixed.ABBR.SendConfiguration_AddressInfo_SendMode
                             Validater.ErrorStatus = Define.Constant.Fixed.ERR_STATUS.FormatPattern
@@ -108,7 +108,7 @@ Namespace Utility
                 With objProgramKey
                     Select Case .WhatIsMySendMode()
                         'The Required Field check If it use the Box or not.(only when it use the Box)
-                        Case CEnumDefine.SendModeType.REFER
+                        Case CEnumDefine.SendModeType.Box
                             ' An empty strUseBoxID skips the box check. Any other value must
                             ' convert with CBool ("True", "False" or a number), otherwise the
                             ' conversion throws.
@@ -118,7 +118,7 @@ Namespace Utility
                                 ' False at the end.
                                 CValidateError.CheckNeccesaryBox(.SendConfiguration.AddressInfo, strErrorResource, CBool(strUseBoxID))
                             End If
-                        Case CEnumDefine.SendModeType.SCANDEST
+                        Case CEnumDefine.SendModeType.None
                             If blnDoSendTypeNoneCheck Then
                                 ' A scan-destination key fails only when both communication and
                                 ' scan settings are disabled. One of the two is enough to pass.
@@ -314,7 +314,7 @@ Namespace Utility
                                 ' based on the key's state before it was cleared.
                                 Dim blnEditFlg As CEnumDefine.EEditFlag = .EditFlag
 
-                                .SetDefault()
+                                .SetDefault(False)
                                 ' Only Registered becomes Deleted. Every other previous flag,
                                 ' including the error flags, becomes NotRegistered.
                                 ' DeleteProgramKey maps the error flags differently.
@@ -338,7 +338,7 @@ Namespace Utility
         ''' <param name="objGroupAbbrCollection">Group Abbr Collection</param>
         Shared Function IsFoundLinkAbbrData(ByVal objProgramKeyCollection As CProgramKeyCollection, ByVal strAbbrNo As String, ByVal objGroupAbbrCollection As CGroupAbbrCollection) As Boolean
             Dim blnIsFound As Boolean = False
-            Dim objGroupAbbr As CGroupAbbr
+            Dim objGroupAbbr As DataObjectV613.Device.Address.CGroupAbbr
 
             Try
                 ' A match on a direct ABBR key, or on any group that lists the number, returns
@@ -402,7 +402,7 @@ Namespace Utility
                             If CInt(.SendConfiguration.AddressInfo.GroupAbbrNo) = CInt(strGroupAbbrNo) Then
                                 Dim blnEditFlg As CEnumDefine.EEditFlag = .EditFlag
 
-                                .SetDefault()
+                                .SetDefault(False)
                                 If blnEditFlg = CEnumDefine.EEditFlag.Registered Then
                                     .EditFlag = CEnumDefine.EEditFlag.Deleted
                                 Else
@@ -484,15 +484,15 @@ Namespace Utility
                     With objFileFormat
                         Select Case objProgramKey.WhatIsMySendMode
                             ' Internet fax sent directly offers only Tiff.
-                            Case CEnumDefine.SendModeType.INTERNET_FAX_DIRECT
+                            Case CEnumDefine.SendModeType.IPAddressFax
                                 .Add(New CComboBoxListItem("Tiff", CResource.GetResource("FaxIfaxType_Tiff")))
                             Case CEnumDefine.SendModeType.SIPFAX, CEnumDefine.SendModeType.IPADDRESSFAX
                                 ' SIP and IP-address fax offer Tiff for MONO and Pdf for A3_C. Any
                                 ' other target model gives an empty list.
                                 Select Case objProgramKey.WhatIsMyTargetModel
-                                    Case CEnumDefine.TargetModelType.MONO
+                                    Case CEnumDefine.TargetModelType.Monochrome
                                         .Add(New CComboBoxListItem("Tiff", CResource.GetResource("FaxIfaxType_Tiff")))
-                                    Case CEnumDefine.TargetModelType.A3_C
+                                    Case CEnumDefine.TargetModelType.Color
                                         .Add(New CComboBoxListItem("Pdf", CResource.GetResource("ScanFaxType_Pdf")))
                                 End Select
                             ' All other fax modes offer both Pdf and Tiff.
@@ -1446,11 +1446,11 @@ Namespace Utility
                         .Add(New CComboBoxListItem("JapanesePostCard", CResource.GetResource("SizeCode_JapanesePostCard")))
                         .Add(New CComboBoxListItem("PhotoE", CResource.GetResource("SizeCode_PhotoE")))
                         .Add(New CComboBoxListItem("PhotoL", CResource.GetResource("SizeCode_PhotoL")))
-                    Case CEnumDefine.MarketAreaType.USA
+                    Case CEnumDefine.MarketAreaType.NorthAmerica
                         .Add(New CComboBoxListItem("In4x6", CResource.GetResource("SizeCode_In4x6")))
                         .Add(New CComboBoxListItem("In3x5", CResource.GetResource("SizeCode_In3x5")))
                         .Add(New CComboBoxListItem("In225x325", CResource.GetResource("SizeCode_In225x325")))
-                    Case CEnumDefine.MarketAreaType.ASIA
+                    Case CEnumDefine.MarketAreaType.Europe
                         .Add(New CComboBoxListItem("PostCard4x6", CResource.GetResource("SizeCode_PostCard4x6")))
                         .Add(New CComboBoxListItem("9x13", CResource.GetResource("SizeCode_9x13")))
                         .Add(New CComboBoxListItem("10x15", CResource.GetResource("SizeCode_10x15")))
@@ -1506,11 +1506,11 @@ Namespace Utility
                         .Add(New CComboBoxListItem("JapanesePostCard", CResource.GetResource("SizeCode_JapanesePostCard")))
                         .Add(New CComboBoxListItem("PhotoE", CResource.GetResource("SizeCode_PhotoE")))
                         .Add(New CComboBoxListItem("PhotoL", CResource.GetResource("SizeCode_PhotoL")))
-                    Case CEnumDefine.MarketAreaType.USA
+                    Case CEnumDefine.MarketAreaType.NorthAmerica
                         .Add(New CComboBoxListItem("In4x6", CResource.GetResource("SizeCode_In4x6")))
                         .Add(New CComboBoxListItem("In3x5", CResource.GetResource("SizeCode_In3x5")))
                         .Add(New CComboBoxListItem("In225x325", CResource.GetResource("SizeCode_In225x325")))
-                    Case CEnumDefine.MarketAreaType.ASIA
+                    Case CEnumDefine.MarketAreaType.Europe
                         .Add(New CComboBoxListItem("PostCard4x6", CResource.GetResource("SizeCode_PostCard4x6")))
                         .Add(New CComboBoxListItem("9x13", CResource.GetResource("SizeCode_9x13")))
                         .Add(New CComboBoxListItem("10x15", CResource.GetResource("SizeCode_10x15")))
@@ -1645,7 +1645,7 @@ Namespace Utility
             ' Name, send group, send mode and network fax model are saved before SetDefault and
             ' put back after it, so a reset keeps the key's identity and destination type and
             ' clears everything else.
-            objProgramKey.SetDefault()
+            objProgramKey.SetDefault(False)
 
             objProgramKey.Name = strName
             With objProgramKey
@@ -1669,7 +1669,7 @@ Namespace Utility
         ''' <param name="objProgramKey">Program Key</param>
         Shared Sub SetDefaultValue_Reffer(ByVal objProgramKey As DataObjectV613.Device.Address.CProgramKey)
             ' Only the key's refer licence is reset; the rest of the key is left alone.
-            objProgramKey.ReferLicence.SetDefault()
+            objProgramKey.ReferLicence.SetDefault(False)
         End Sub
 
         ''' <summary>
@@ -1699,7 +1699,7 @@ Namespace Utility
                 Select Case objProgramKey.WhatIsMySendMode()
                     Case SendModeType.SIPFAX, SendModeType.IPADDRESSFAX
                         Select Case objProgramKey.WhatIsMyTargetModel
-                            Case CEnumDefine.TargetModelType.A3_C
+                            Case CEnumDefine.TargetModelType.Color
                                 .ScanConfiguration.FileFormat = "Pdf"
                             ' Every target model other than A3_C gets black-only output with auto
                             ' colour turned off for SIP and IP-address fax. The colour info is
@@ -1781,7 +1781,7 @@ Namespace Utility
             ' In the USA the labels change to Ledger, Legal and Letter, but the stored values stay
             ' "A3", "B4" and "A4", so a saved value means the same in every market.
             Select Case objDeviceInfo.WhatIsMyMarketArea
-                Case CEnumDefine.MarketAreaType.USA
+                Case CEnumDefine.MarketAreaType.NorthAmerica
                     With cboPaperSizeItems
                         .Add(New CComboBoxListItem("A3", CResource.GetResource("Ifax_Paper_Ledger")))
                         .Add(New CComboBoxListItem("B4", CResource.GetResource("Ifax_Paper_Legal")))
@@ -1991,7 +1991,7 @@ Namespace Utility
                                         ByVal objMyDeviceInfo As CDevice, ByVal objParameterInfo As CParameterInfo) As CProgramKeyCollection
             Dim objProgramKeyCollection As New CProgramKeyCollection
             Dim objProgramKey As DataObjectV613.Device.Address.CProgramKey
-            Dim objLicenceFunctions As Device.AdminSetting.Permanent.Function.CLicenceFunctions
+            Dim objLicenceFunctions As Device.AdminSetting.DetailInfo.CSupportFunction
             objLicenceFunctions = objMyDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SupportFunction
 
             ' Keys whose send mode the device does not support are dropped without a placeholder.
@@ -2002,7 +2002,7 @@ Namespace Utility
 
                 With objLicenceFunctions
                     Select Case tmpProgramKey.WhatIsMySendMode()
-                        Case CEnumDefine.SendModeType.INTERNET_FAX_DIRECT
+                        Case CEnumDefine.SendModeType.IPAddressFax
                             If objParameterInfo.IsSupportIfax(objMyDeviceInfo) Then
                                 objProgramKey = tmpProgramKey.Copy()
                             End If

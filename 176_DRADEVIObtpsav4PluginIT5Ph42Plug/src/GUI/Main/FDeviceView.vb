@@ -201,8 +201,7 @@ Namespace GUI.Main
 
         Private Shared Function HasView(ByVal nodeType As NodeType) As Boolean
             Select Case nodeType
-                Case NodeType.DeviceSystemType, NodeType.DeviceCounterType, _
-                     NodeType.AuthAccountType, NodeType.AuthUserType, _
+                Case NodeType.AuthAccountType, NodeType.AuthUserType, _
                      NodeType.AddressRootType, NodeType.AddressSpeedDialType, NodeType.AddressGroupType
                     Return True
             End Select
@@ -213,10 +212,6 @@ Namespace GUI.Main
             Dim info As CDeviceManagementInfo = Me.TargetDeviceManagementInfo
             Dim device As DataObjectV613.CDevice = Me.TargetDevice
             Select Case nodeType
-                Case NodeType.DeviceSystemType
-                    Return New MdiChild.DeviceInfo.MfpDeviceInfo(info, device, m_ParameterInfo)
-                Case NodeType.DeviceCounterType
-                    Return New MdiChild.DeviceInfo.MfpCounterInfo(info, device, m_ParameterInfo)
                 Case NodeType.AuthAccountType
                     Return New MdiChild.AuthSetting.MfpTrackSetting(info, device, m_ParameterInfo)
                 Case NodeType.AuthUserType
@@ -358,18 +353,6 @@ Namespace GUI.Main
         ''' </summary>
         Private Sub RestoreAuthSetting(ByVal sender As Object, ByVal e As EventArgs) Handles mnuAuthRestore.Click
             Dim control As New AuthRestore.AuthRestoreControl(Me.TargetDeviceManagementInfo, Me.TargetDevice, Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath, False, True, False, False, False)
-            If Not control.Execute() Then Return
-            Me.TargetDeviceManagementInfo = control.ResultManagementInfo
-            Me.TargetDevice = control.ResultDevice
-            BuildFunctionTree()
-        End Sub
-
-        ''' <summary>
-        ''' Changes the device's auth mode to one of the program's auth templates (the change-auth-mode
-        ''' wizard writes it) and shows what the device holds after it.
-        ''' </summary>
-        Private Sub ChangeAuthMode(ByVal sender As Object, ByVal e As EventArgs) Handles mnuAuthModeChange.Click
-            Dim control As New ChangeAuthMode.CWizardControl(Me.TargetDeviceManagementInfo, Me.TargetDevice, GetTemplate(), Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath, False)
             If Not control.Execute() Then Return
             Me.TargetDeviceManagementInfo = control.ResultManagementInfo
             Me.TargetDevice = control.ResultDevice

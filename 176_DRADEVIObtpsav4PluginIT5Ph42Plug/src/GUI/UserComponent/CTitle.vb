@@ -41,14 +41,14 @@ Namespace GUI.UserComponent
 
         ' The required state comes from the define item; when it is set, the label text is wrapped
         ' in a red SPAN, otherwise it is shown plain.
-        Dim objItem As CDefineItem = objDefinrItem.IsRequired
+        Dim objItem As CDefineItem = objDefinrItem
 
         Dim strOld As String = objControl.Text
         ' Existing SPAN tags are stripped first, so calling this again does not nest the markup.
         strOld = GetItemName(strOld)
 
-        strNecessaryHead = IIf(objItem.bIs, "<SPAN STYLE=""color:red"">", "")
-        strNecessaryTail = IIf(objItem.bIs, "</SPAN>", "")
+        strNecessaryHead = IIf(objItem.Necessary, "<SPAN STYLE=""color:red"">", "")
+        strNecessaryTail = IIf(objItem.Necessary, "</SPAN>", "")
 
         strNecessary = strNecessaryHead & strOld & strNecessaryTail
 

@@ -129,7 +129,7 @@ Namespace SdkLibV613.ComSequence
         ''' <summary>
         ''' 機器データの新規作成
         ''' </summary>
-        Private Shared Function createNewDeviceData(ByVal _DeviceManagementInfo As CDeviceManagementInfo) As DataObjectV613.CDevice
+        Public Shared Function createNewDeviceData(ByVal _DeviceManagementInfo As CDeviceManagementInfo) As DataObjectV613.CDevice
             ' Builds a factory-default record. The slot counts filled below must match the
             ' MaxValue strings set here, so change both together.
             Dim newDevice As New DataObjectV613.CDevice

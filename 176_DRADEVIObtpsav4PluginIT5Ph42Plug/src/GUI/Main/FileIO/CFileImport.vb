@@ -122,13 +122,13 @@ Public Class CFileImport
         ' while PKI mode is running.
         For Each Abbr As CAbbr In ImportDevice.DeviceData.Address.AbbrCollection
 
-            If Abbr.WhatIsMySendMode() = CEnumDefine.SendModeType.SmbBox Then
+            If Abbr.WhatIsMySendMode() = CEnumDefine.SendModeType.Box Then
                 Abbr.SendConfiguration.AddressInfo.BoxMode = New CBoxMode()
                 Abbr.SendConfiguration.AddressInfo.BoxMode.BoxID = ""
                 Continue For
             End If
 
-            If (Abbr.WhatIsMySendMode() = CEnumDefine.SendModeType.SmbFolder) AndAlso _PKIModeRuning Then
+            If (Abbr.WhatIsMySendMode() = CEnumDefine.SendModeType.Smb) AndAlso _PKIModeRuning Then
                 Abbr.SendConfiguration.AddressInfo.SmbMode.User = String.Empty
                 Abbr.SendConfiguration.AddressInfo.SmbMode.Password = String.Empty
             End If
@@ -137,13 +137,13 @@ Public Class CFileImport
 
         For Each ProgramKey As CProgramKey In ImportDevice.DeviceData.Address.ProgramKeyCollection
 
-            If ProgramKey.WhatIsMySendMode() = CEnumDefine.SendModeType.SmbBox Then
+            If ProgramKey.WhatIsMySendMode() = CEnumDefine.SendModeType.Box Then
                 ProgramKey.SendConfiguration.AddressInfo.BoxMode = New CBoxMode()
                 ProgramKey.SendConfiguration.AddressInfo.BoxMode.BoxID = ""
                 Continue For
             End If
 
-            If (ProgramKey.WhatIsMySendMode() = CEnumDefine.SendModeType.SmbFolder) AndAlso _PKIModeRuning Then
+            If (ProgramKey.WhatIsMySendMode() = CEnumDefine.SendModeType.Smb) AndAlso _PKIModeRuning Then
                 ProgramKey.SendConfiguration.AddressInfo.SmbMode.User = String.Empty
                 ProgramKey.SendConfiguration.AddressInfo.SmbMode.Password = String.Empty
             End If
@@ -152,13 +152,13 @@ Public Class CFileImport
         ' Same clean-up for the VLAN working set.
         For Each Abbr As CAbbr In ImportDevice.DeviceDataVLAN.Address.AbbrCollection
 
-            If Abbr.WhatIsMySendMode() = CEnumDefine.SendModeType.SmbBox Then
+            If Abbr.WhatIsMySendMode() = CEnumDefine.SendModeType.Box Then
                 Abbr.SendConfiguration.AddressInfo.BoxMode = New CBoxMode()
                 Abbr.SendConfiguration.AddressInfo.BoxMode.BoxID = ""
                 Continue For
             End If
 
-            If (Abbr.WhatIsMySendMode() = CEnumDefine.SendModeType.SmbFolder) AndAlso _PKIModeRuning Then
+            If (Abbr.WhatIsMySendMode() = CEnumDefine.SendModeType.Smb) AndAlso _PKIModeRuning Then
                 Abbr.SendConfiguration.AddressInfo.SmbMode.User = String.Empty
                 Abbr.SendConfiguration.AddressInfo.SmbMode.Password = String.Empty
             End If
@@ -167,13 +167,13 @@ Public Class CFileImport
 
         For Each ProgramKey As CProgramKey In ImportDevice.DeviceDataVLAN.Address.ProgramKeyCollection
 
-            If ProgramKey.WhatIsMySendMode() = CEnumDefine.SendModeType.SmbBox Then
+            If ProgramKey.WhatIsMySendMode() = CEnumDefine.SendModeType.Box Then
                 ProgramKey.SendConfiguration.AddressInfo.BoxMode = New CBoxMode()
                 ProgramKey.SendConfiguration.AddressInfo.BoxMode.BoxID = ""
                 Continue For
             End If
 
-            If (ProgramKey.WhatIsMySendMode() = CEnumDefine.SendModeType.SmbFolder) AndAlso _PKIModeRuning Then
+            If (ProgramKey.WhatIsMySendMode() = CEnumDefine.SendModeType.Smb) AndAlso _PKIModeRuning Then
                 ProgramKey.SendConfiguration.AddressInfo.SmbMode.User = String.Empty
                 ProgramKey.SendConfiguration.AddressInfo.SmbMode.Password = String.Empty
             End If
