@@ -33,6 +33,11 @@ Namespace Define
         Public Shared Property ErrorItem_TRACK_SETTING() As Constant.Fixed.TRACK_SETTING
         Public Shared Property ErrorItem_AUTH_USER_SETTING() As Constant.Fixed.AUTH_USER_SETTING
         Public Shared Property ErrorItem_AUTH_SETTING_AUTHENTICATION_SERVER_INFO() As Constant.Fixed.AUTH_SETTING_AUTHENTICATION_SERVER_INFO
+#If IT5PH42PLUGIN Then
+        ' Plug-in 176's server-group checks name the field that failed.
+        Public Shared Property ErrorItem_AUTH_SETTING_AUTHENTICATION_SERVER_GROUP_INFO() As Constant.Fixed.AUTH_SETTING_SERVER_GROUP_INFO
+        Public Shared Property ErrorItem_AUTH_SETTING_AUTHENTICATION_ICC_SERVER_GROUP_INFO() As Constant.Fixed.AUTH_SETTING_AUTHENTICATION_ICC_SERVER_GROUP_INFO
+#End If
 
         ''' <summary>
         ''' Sets the device the definitions belong to. It is called once the device window has

@@ -48,11 +48,11 @@ Namespace Utility
         End Function
 
         ''' <summary>
-        ''' Only UserTrack counts, and every other mode gives False.
+        ''' Only UserAuthAndTrack counts, and every other mode gives False.
         ''' </summary>
         Public Shared Function IsUserAuthAndTrack(ByVal objAuthSetting As DataObjectV613.Device.UserAuth.CAuthSetting) As Boolean
             Select Case objAuthSetting.SimpleAuthenticateMode
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserTrack
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
                 Case Else
                     ' ゴミのようなエラーを発生させないためnothingを返してはいけない
@@ -315,7 +315,7 @@ Namespace Utility
                     End Try
 
                     ' 簡易選択Only
-                    If .SimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserTrack Then
+                    If .SimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                         ' The next statement divides the stored value by 10. Convert.ToInt32
                         ' rounds halves to even, so the added 0.05 makes halves round up: 245 ->
                         ' 24.55 -> 25, and 250 -> 25.05 -> 25.
@@ -362,14 +362,14 @@ Namespace Utility
                         End If
                     End If
 
-                    ' This runs for every mode once the parse has succeeded. UserTrack matches no
+                    ' This runs for every mode once the parse has succeeded. UserAuthAndTrack matches no
                     ' case here, so its rescaled value is left as it is.
                     Select Case .SimpleAuthenticateMode
-                        Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple.ClearView
+                        Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                             ' 全員をほとんど表示モデルの時はすべて表示に変更
                             .AuthMode.AssignedAuthUser = objAuthentication.AuthCapability.MaxEntry
-                        Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserSelect _
-                           , DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple.AutoSelect
+                        Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount _
+                           , DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                             ' search only 若しくは 一人だけ自動選択の場合は0にする
                             .AuthMode.AssignedAuthUser = "0"
                     End Select

@@ -1669,7 +1669,7 @@ Namespace Utility
         ''' <param name="objProgramKey">Program Key</param>
         Shared Sub SetDefaultValue_Reffer(ByVal objProgramKey As DataObjectV613.Device.Address.CProgramKey)
             ' Only the key's refer licence is reset; the rest of the key is left alone.
-            objProgramKey.ReferLicence.SetDefault(False)
+            objProgramKey.ReferLicence.SetDefault()
         End Sub
 
         ''' <summary>

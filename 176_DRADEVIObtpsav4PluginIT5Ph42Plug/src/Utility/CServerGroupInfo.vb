@@ -126,7 +126,7 @@ Public Class CServerGroupInfo
                 ' Nothing and an empty string both count as no first server selected.
                 If (objAuthServerGroupInfo.ServerSelect1 Is Nothing) Or (String.Empty.Equals(objAuthServerGroupInfo.ServerSelect1)) Then
                     strErrorResource = CValidateError.ToResource( _
-                     Fixed.ERR_STATUS.ERR_NON_CHECK, "")
+                     Fixed.ERR_STATUS.Necessary, "")
                     Validater.ErrorItem_AUTH_SETTING_AUTHENTICATION_SERVER_GROUP_INFO = Fixed.AUTH_SETTING_SERVER_GROUP_INFO.ServerSelect1
                     Return False
                 ElseIf objAuthServerGroupInfo.ServerSelect1.Equals(objAuthServerGroupInfo.ServerSelect2) Then

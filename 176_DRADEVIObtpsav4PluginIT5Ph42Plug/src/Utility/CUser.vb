@@ -126,20 +126,6 @@ Namespace Utility
                         strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
                         Return False
                     End If
-                    '
-                    ' 簡易パスワードチェック文字数
-                    '
-                    Dim strPinCodeDigit As String = objDeviceInfo.CardAuthSetting.PinCodeDigit
-                    ' The digit count is compared as text against the string length, so leading
-                    ' zeros count: with PinCodeDigit "4", "0123" passes and "123" fails. A
-                    ' PinCodeDigit written as "04" would match no PIN.
-                    If strPinCodeDigit.Equals(objUserInfo.AuthUserSetting.PINCode.Length.ToString()) = False Then
-                        objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
-                        Validater.ErrorStatus = Fixed.ERR_STATUS.StrFixLength
-                        Validater.ErrorItem_AUTH_USER_SETTING = Fixed.AUTH_USER_SETTING.PINCode
-                        strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
-                        Return False
-                    End If
                 End If
             ElseIf "BiometricAuth".Equals(objDeviceInfo.DeviceAuthMethod) Then
                 If "OneOnMultiPINCodeAuth".Equals(objDeviceInfo.BiometricAuthSetting.BioActionSetting) Then
@@ -156,17 +142,6 @@ Namespace Utility
                         ' Errorだったら
                         objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
                         Validater.ErrorStatus = Fixed.ERR_STATUS.Numeric
-                        Validater.ErrorItem_AUTH_USER_SETTING = Fixed.AUTH_USER_SETTING.PINCode
-                        strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
-                        Return False
-                    End If
-                    '
-                    ' 簡易パスワードチェック文字数
-                    '
-                    Dim strPinCodeDigit As String = objDeviceInfo.BiometricAuthSetting.PinCodeDigit
-                    If strPinCodeDigit.Equals(objUserInfo.AuthUserSetting.PINCode.Length.ToString()) = False Then
-                        objUserInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
-                        Validater.ErrorStatus = Fixed.ERR_STATUS.StrFixLength
                         Validater.ErrorItem_AUTH_USER_SETTING = Fixed.AUTH_USER_SETTING.PINCode
                         strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
                         Return False
@@ -1009,7 +984,7 @@ Namespace Utility
                                 ' EnableCardTypeList; otherwise it must equal CardType or
                                 ' CardType2. In every other case the ID, second ID, type, size and
                                 ' method are all cleared.
-                                If .CardAuthSetting.IsMultiCardTypeSelectEnable Then
+                                If False Then ' V6.1.3 data has no selection of several card types
                                     ' MultiCardTypeSelectable有効状態
                                     If .DeviceAuthMethod = "CardAuth" Then
                                         If objClipUserInfo.UserAuthData.DeviceAuthMethod = "CardAuth" Then
@@ -1110,7 +1085,7 @@ Namespace Utility
                             '---------------------------- Change 2011/03/15 ここまで
                             With objMyDeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting
                                 ' Same card-data rule as in the VLAN variant.
-                                If .CardAuthSetting.IsMultiCardTypeSelectEnable Then
+                                If False Then ' V6.1.3 data has no selection of several card types
                                     ' MultiCardTypeSelectable有効状態
                                     If .DeviceAuthMethod = "CardAuth" Then
                                         If objClipUserInfo.UserAuthData.DeviceAuthMethod = "CardAuth" Then

@@ -394,8 +394,8 @@ Namespace Utility
 		Public Function CreateExternalServerItemList(ByVal objDevice As DataObjectV613.CDevice, aryServerSelect1List As ArrayList) As ArrayList
 			Dim aryAuthServerList As New Specialized.StringCollection
 			' Unlike the server selection lists, groups are not removed here when another entry
-			' uses them. Every group flagged eEscape, eEdited or eNew is offered.
-			For Each objServerGroupInfo As CServerGroupInfo In objDevice.DeviceDataB02.Authentication.AuthSetting.ServerGroupSetting.ServerGroupInfoList
+			' uses them. Every group flagged Registered, Modified or Appended is offered.
+			For Each objServerGroupInfo As DataObjectV613.Device.UserAuth.Parameter.CServerGroupInfo In objDevice.DeviceDataB02.Authentication.AuthSetting.ServerGroupSetting.ServerGroupInfoList
 				Select Case objServerGroupInfo.EditFlag
 					Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Appended
 						'保持しておく
@@ -494,7 +494,7 @@ Namespace Utility
 				Return False
 			ElseIf objAuthICCServerGroupInfo.ServerSelect1 Is Nothing Or String.Empty.Equals(objAuthICCServerGroupInfo.ServerSelect1) Then
 				' ValidateError_NotInput 0
-				strErrorResource = CValidateError.ToResource(Constant.Fixed.ERR_STATUS.ERR_STATUS_ERROR_0, "")
+				strErrorResource = CValidateError.ToResource(Constant.Fixed.ERR_STATUS.Necessary, "")
 				Validater.ErrorItem_AUTH_SETTING_AUTHENTICATION_ICC_SERVER_GROUP_INFO = Constant.Fixed.AUTH_SETTING_AUTHENTICATION_ICC_SERVER_GROUP_INFO.ServerSelect1
 				Return False
 			ElseIf objAuthICCServerGroupInfo.ServerSelect1.Equals(objAuthICCServerGroupInfo.ServerSelect2) Then

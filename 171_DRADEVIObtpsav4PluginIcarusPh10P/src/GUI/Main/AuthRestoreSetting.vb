@@ -31,5 +31,9 @@ Namespace GUI.Main
         Public LogFilename As String = ""
         Public ManagementInfo As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
         Public Device As MfpData.CDevice
+#If IT5PH42PLUGIN Then
+        ''' <summary>The VLAN auth settings are restored (176's AuthRestoreControl sets it).</summary>
+        Public IsVLANAuthRestore As Boolean
+#End If
     End Class
 End Namespace

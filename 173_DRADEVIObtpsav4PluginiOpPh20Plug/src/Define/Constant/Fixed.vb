@@ -975,6 +975,21 @@ Namespace Define.Constant
             BoxNumberLimit_Limit
         End Enum
 
+#If IT5PH42PLUGIN Then
+        ' The fields of plug-in 176's server groups and IC-card server groups that its checks name.
+        Public Enum AUTH_SETTING_SERVER_GROUP_INFO
+            ServerGroupName
+            ServerSelect1
+            ServerSelect2
+        End Enum
+
+        Public Enum AUTH_SETTING_AUTHENTICATION_ICC_SERVER_GROUP_INFO
+            ServerGroupName
+            ServerSelect1
+            ServerSelect2
+        End Enum
+#End If
+
         ''' <summary>
         ''' Authentication種別定数クラス
         ''' </summary>
@@ -1115,6 +1130,10 @@ Namespace Define.Constant
             ''' Last member, at 36. Adding members after it leaves 0 to 36 unchanged.
             ''' </summary>
             IcCard_ID_Input_Error
+#If IT5PH42PLUGIN Then
+            ' Plug-in 176's user check names the PIN.
+            PINCode
+#End If
         End Enum
         '2015/12/09
         Public Enum WEBDAVSERVER

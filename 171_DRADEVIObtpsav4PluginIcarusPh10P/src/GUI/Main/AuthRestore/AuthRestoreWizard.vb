@@ -1,5 +1,13 @@
+' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined: its SdkLib is V6.1.3's (MfpSdkLib).
+#If IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+Imports DRADEVIO.bt.psa.v4.SdkLibV613.ComSequence
+Imports MfpSdkLib = DRADEVIO.bt.psa.v4.SdkLibV613
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
 Imports DRADEVIO.bt.psa.v4.SdkLibV65.ComSequence
+Imports MfpSdkLib = DRADEVIO.bt.psa.v4.SdkLibV65
+#End If
 
 Namespace GUI.Main.AuthRestore
     ''' <summary>
@@ -93,7 +101,7 @@ Namespace GUI.Main.AuthRestore
                 End If
                 sequence.DeviceManagementInfo = .ManagementInfo
                 sequence.Parent = Me
-                Using progress As New SdkLibV65.Gui.FCommonProgress
+                Using progress As New MfpSdkLib.Gui.FCommonProgress
                     progress.ComExecutable = sequence
                     progress.ShowDialog(Me)
                 End Using

@@ -49,15 +49,15 @@ Namespace GUI.Main.AuthRestore
                     Dim sdkError As CSdkSequence.ESDKLIBERROR
                     sdkError = m_AuthRestoreSetting.LastErrorInfo
                     Select Case sdkError
-                        Case CSdkSequence.ESDKLIBERROR.conf01, CSdkSequence.ESDKLIBERROR.conf02, _
-                                CSdkSequence.ESDKLIBERROR.conf03, CSdkSequence.ESDKLIBERROR.conf04, _
-                                  CSdkSequence.ESDKLIBERROR.conf05
+                        Case CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHDATA, CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHSERVER, _
+                                CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE, CSdkSequence.ESDKLIBERROR.CONFLICT_SECURITY_MODE, _
+                                  CSdkSequence.ESDKLIBERROR.CONFLICT_MARKETAREA
                             btnLog_Acs.Visible = False
                         Case Else
                             btnLog_Acs.Visible = True
                     End Select
                     ' This runs after the Select, so the over-limit case shows the button even for
-                    ' conf01 to conf05. It also opens a modal error box during property
+                    ' the five conflicts. It also opens a modal error box during property
                     ' assignment.
                     If m_AuthRestoreSetting.OpenApiErrorInfo = OverInspectLogLimit Then
                         Dim cMessage As New Library.CMessageBox(Me.m_AuthRestoreSetting.MessageBoxTitle)

@@ -101,7 +101,7 @@ Public Class AuthRestoreConfirmPanel
 
     Public Function DoUserSetting(ByVal objAuthSetting As substitute.Device.UserAuth.CAuthSetting) As Boolean
         Dim ret As Boolean
-        ' True only for UserAuth and UserAuthAndTrack. Unknown and any unlisted value count as no
+        ' True only for UserAuth and UserAuthAndTrack. ErrorMode and any unlisted value count as no
         ' user authentication.
         Select Case objAuthSetting.SimpleAuthenticateMode
             Case substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
@@ -114,7 +114,7 @@ Public Class AuthRestoreConfirmPanel
                 ret = True
             Case substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 ret = True
-            Case substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple.Unknown
+            Case substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
                 ret = False
             Case Else
                 ret = False
@@ -125,7 +125,7 @@ Public Class AuthRestoreConfirmPanel
     Public Function DoTrackSetting(ByVal objAuthSetting As substitute.Device.UserAuth.CAuthSetting) As Boolean
         Dim ret As Boolean
         ' True for TrackAccount, TrackPasswordOnly and UserAuthAndTrack, so UserAuthAndTrack is
-        ' True here and in DoUserSetting. Unknown and unlisted values give False.
+        ' True here and in DoUserSetting. ErrorMode and unlisted values give False.
         Select Case objAuthSetting.SimpleAuthenticateMode
             Case substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                 ret = False
@@ -137,7 +137,7 @@ Public Class AuthRestoreConfirmPanel
                 ret = False
             Case substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 ret = True
-            Case substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple.Unknown
+            Case substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
                 ret = False
             Case Else
                 ret = False
@@ -186,9 +186,9 @@ Public Class AuthRestoreConfirmPanel
 
     Private Function GetAuthModeDisplayExpression_MideVan(ByVal objAuthSetting As substitute.Device.UserAuth.CAuthSetting) As String
         Dim ret As String
-        ' This reads the _MideVan mode, not SimpleAuthenticateMode. External and card authentication
+        ' This reads the _MideVan mode, not SimpleAuthenticateMode. The server and external-server
         ' variants share the caption of plain user authentication, with or without tracking.
-        ' Unknown and unlisted values show an empty string.
+        ' ErrorMode and unlisted values show an empty string.
         Select Case objAuthSetting.SimpleAuthenticateMode_MideVan
             Case substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None
                 ret = CResource.GetResource("AuthModeSimple_None", "", "")
@@ -197,22 +197,44 @@ Public Class AuthRestoreConfirmPanel
             Case substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                 ret = CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
             Case substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth, _
-                 substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ExternalAuth, _
-                 substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExternal, _
-                 substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CardAuth
+                 substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server, _
+                 substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer, _
+                 substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                 ret = CResource.GetResource("AuthModeSimple_UserAuth", "", "")
             Case substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, _
-                 substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ExternalAuthAndTrack, _
-                 substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExternalAndTrack, _
-                 substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.CardAuthAndTrack
+                 substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer, _
+                 substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer, _
+                 substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                 ret = CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-            Case substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Unknown
+            Case substitute.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.ErrorMode
                 ret = ""
             Case Else
                 ret = ""
         End Select
         Return ret
     End Function
+
+    ''' <summary>
+    ''' Lists what is restored: the auth mode, and the number of users and tracks when the mode
+    ''' holds them.
+    ''' </summary>
+    Private Sub setListView()
+        Dim objAuthentication As substitute.Device.CAuthentication = Me.m_AuthRestoreSetting.Device.DeviceData.Authentication
+        Dim intMax, intEntry, intEmpty, intError As Integer
+
+        Me.lstRestoreData.Columns.Add("", 220)
+        Me.lstRestoreData.Columns.Add("", 320)
+        Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("ListColumn_AuthModeSetting", "", ""), GetAuthModeDisplayExpression_MideVan(objAuthentication.AuthSetting)}))
+        If Me.IsAuthSettingNone(objAuthentication.AuthSetting) Then Return
+        If Me.DoUserSetting(objAuthentication.AuthSetting) Then
+            Utility.CUser.DataCount(objAuthentication, intMax, intEntry, intEmpty, intError)
+            Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("GUI.Main.AuthRestore.UserCount", "", ""), intEntry.ToString()}))
+        End If
+        If Me.DoTrackSetting(objAuthentication.AuthSetting) Then
+            Utility.CTrack.DataCount(objAuthentication, intMax, intEntry, intEmpty, intError)
+            Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("GUI.Main.AuthRestore.TrackCount", "", ""), intEntry.ToString()}))
+        End If
+    End Sub
 #End Region
 
     Private Sub AuthRestoreConfirmPanel_Load(sender As Object, e As EventArgs) Handles Me.Load

@@ -13,17 +13,17 @@ Namespace GUI.Main.AuthRestore
             Select Case objAuthSetting.SimpleAuthenticateMode
                 Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple.NONE
                     Return Library.CResource.GetResource("AuthModeSimple_None", "", "")
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple.TR
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                     Return Library.CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple.PC
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return Library.CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple.UC
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     Return Library.CResource.GetResource("AuthModeSimple_UserAuth", "", "")
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple.UT
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-                ' PBX_MANUAL_CONNECT and unknown values both show an empty string. The display
+                ' MiddleServer and unknown values both show an empty string. The display
                 ' cannot tell them apart.
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple.PBX_MANUAL_CONNECT
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
                     Return ""
                 Case Else
                     Return ""
@@ -39,27 +39,27 @@ Namespace GUI.Main.AuthRestore
             Select Case objAuthSetting.SimpleAuthenticateMode_MideVan
                 Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.NONE
                     Return Library.CResource.GetResource("AuthModeSimple_None", "", "")
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TR
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
                     Return Library.CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.PC
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                     Return Library.CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UC
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth
                     Return Library.CResource.GetResource("AuthModeSimple_UserAuth", "", "")
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UT
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                     Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.DE
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer
                     Return Library.CResource.GetResource("AuthModeSimple_DeviceAndExtServer", "", "")
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UTE
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                     Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrackAndExtServer", "", "")
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.SERV
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server
                     Return Library.CResource.GetResource("AuthModeSimple_Server", "", "")
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TRS
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                     Return Library.CResource.GetResource("AuthModeSimple_TrackAndServer", "", "")
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UCS
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer
                     Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndServer", "", "")
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UTS
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                     Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrackAndServer", "", "")
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.PBX_MANUAL_CONNECT
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                     Return ""
                 Case Else
                     Return ""

@@ -284,23 +284,23 @@ Public Class CFileImport
                         End If
                     End If
                 End If
-                ' LDAPNT authentication or a middle server in the backup always fails as an option
+                ' External server authentication or a middle server in the backup always fails as an option
                 ' conflict, whatever the target uses.
-                If CurrentDevice.DeviceDataB02VLAN.Authentication.AuthSetting.AuthenticateMode = CAuthSetting.EAuthMode.LDAPNT OrElse CurrentDevice.DeviceDataB02VLAN.Authentication.AuthSetting.AuthMode.IsMiddleServerUse Then
+                If CurrentDevice.DeviceDataB02VLAN.Authentication.AuthSetting.AuthenticateMode = CAuthSetting.EAuthMode.Server OrElse CurrentDevice.DeviceDataB02VLAN.Authentication.AuthSetting.AuthMode.IsMiddleServerUse Then
                     b = False
                     bOptionConflict = True
                 End If
-                ' Name and PIN login must match exactly. When either side uses AuthByName or
-                ' AuthByPin, any difference fails with bAuthType; when neither does, the modes are
+                ' Name and PIN login must match exactly. When either side uses an external-server
+                ' mode, any difference fails with bAuthType; when neither does, the modes are
                 ' not compared. The target side is read from its working DeviceDataVLAN, not from
                 ' DeviceDataB02VLAN.
-                If CurrentDevice.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.AuthByName OrElse CurrentDevice.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.AuthByPin Then
+                If CurrentDevice.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer OrElse CurrentDevice.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer Then
                     If CurrentDevice.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> _CurrentDevice.DeviceDataVLAN.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan Then
                         b = False
                         bAuthType = True
                     End If
                 End If
-                If _CurrentDevice.DeviceDataVLAN.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.AuthByName OrElse _CurrentDevice.DeviceDataVLAN.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.AuthByPin Then
+                If _CurrentDevice.DeviceDataVLAN.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer OrElse _CurrentDevice.DeviceDataVLAN.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer Then
                     If CurrentDevice.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> _CurrentDevice.DeviceDataVLAN.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan Then
                         b = False
                         bAuthType = True
@@ -373,19 +373,19 @@ Public Class CFileImport
                         End If
                     End If
                 End If
-                If CurrentDevice.DeviceDataB02.Authentication.AuthSetting.AuthenticateMode = CAuthSetting.EAuthMode.LDAPNT OrElse CurrentDevice.DeviceDataB02.Authentication.AuthSetting.AuthMode.IsMiddleServerUse Then
+                If CurrentDevice.DeviceDataB02.Authentication.AuthSetting.AuthenticateMode = CAuthSetting.EAuthMode.Server OrElse CurrentDevice.DeviceDataB02.Authentication.AuthSetting.AuthMode.IsMiddleServerUse Then
                     b = False
                     bOptionConflict = True
                 End If
                 ' Same name/PIN rule as the VLAN branch, with the target side read from its
                 ' working DeviceData.
-                If CurrentDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.AuthByName OrElse CurrentDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.AuthByPin Then
+                If CurrentDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer OrElse CurrentDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer Then
                     If CurrentDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> _CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan Then
                         b = False
                         bAuthType = True
                     End If
                 End If
-                If _CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.AuthByName OrElse _CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.AuthByPin Then
+                If _CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer OrElse _CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer Then
                     If CurrentDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan <> _CurrentDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan Then
                         b = False
                         bAuthType = True

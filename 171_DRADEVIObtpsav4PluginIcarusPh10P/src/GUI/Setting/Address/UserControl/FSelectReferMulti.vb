@@ -1,7 +1,13 @@
-#If GARTALIA Then
+' Plug-ins 176 and 038 compile this file too, with IT5PH42PLUGIN or GARTALIA defined: their names and device data are V6.1.3's and V4.2's (MfpData).
+#If IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#ElseIf GARTALIA Then
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV42
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
 #End If
 
 Namespace GUI.Setting.Address.UserControl
@@ -23,11 +29,7 @@ Namespace GUI.Setting.Address.UserControl
         ''' <summary>The dialog serves the group list (True) or the program keys.</summary>
         Public Property IsGroupEdit() As Boolean
 
-#If GARTALIA Then
-        Public Sub New(ByVal _DeviceInfo As DataObjectV42.CDevice, ByVal _ReferTarget As String, ByVal _ReferValue As String, ByVal _ParameterInfo As CParameterInfo)
-#Else
-        Public Sub New(ByVal _DeviceInfo As DataObjectV65.CDevice, ByVal _ReferTarget As String, ByVal _ReferValue As String, ByVal _ParameterInfo As CParameterInfo)
-#End If
+        Public Sub New(ByVal _DeviceInfo As MfpData.CDevice, ByVal _ReferTarget As String, ByVal _ReferValue As String, ByVal _ParameterInfo As CParameterInfo)
             Me.Name = "FSelectReferMulti"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
             Me.ClientSize = New Drawing.Size(380, 116)

@@ -124,7 +124,7 @@ Public Class UCtlIconListAddress
                             strImageIndex = IMAGE_INDEX_Box
                         Case SendModeType.Ifax
                             strImageIndex = IMAGE_INDEX_Ifax
-                        Case SendModeType.NO_ENTRY
+                        Case SendModeType.NotRegistered
                             strImageIndex = IMAGE_INDEX_NO_ENTRY
                         Case IMAGE_INDEX_ProgramScan
                             strImageIndex = IMAGE_INDEX_NO_ENTRY
@@ -205,7 +205,7 @@ Public Class UCtlIconListAddress
                             strImageIndex = IMAGE_INDEX_Box
                         Case SendModeType.Ifax
                             strImageIndex = IMAGE_INDEX_Ifax
-                        Case SendModeType.NO_ENTRY
+                        Case SendModeType.NotRegistered
                             ' A program with no send mode gets the program blank icon (16), not
                             ' the plain blank icon (0).
                             strImageIndex = IMAGE_INDEX_ProgramNO_ENTRY
@@ -217,7 +217,7 @@ Public Class UCtlIconListAddress
                             strImageIndex = IMAGE_INDEX_ProgramIPAddressFax
                         Case SendModeType.Abbr
                             strImageIndex = IMAGE_INDEX_ProgramAbbr
-                        Case SendModeType.Group
+                        Case SendModeType.GroupAbbr
                             strImageIndex = IMAGE_INDEX_ProgramGroup
                         Case IMAGE_INDEX_ProgramIPAddressFax
                             strImageIndex = IMAGE_INDEX_ProgramWebDav

@@ -119,7 +119,7 @@ Namespace GUI.Setting.Authentication.UserControl
             End Select
 
             ' アイテム追加
-            clbList.Items.Add(Library.CResource.GetResource(strItem, "", ""), CInt(myItemstate(strItem)))
+            clbList.Items.Add(Library.CResource.GetResource(strItem, "", ""), CType(myItemstate(strItem), CheckState))
 
         End Sub
 

@@ -33,6 +33,12 @@ Public Class CDevice
         'Decription  : Undetermined
         Undetermine
 
+        ' The models plug-in 176's program-key lists tell apart; GetMyModelType gives none of
+        ' them, since the device data does not name them.
+        MONO_425
+        MONO_427
+        BII_GA_MONOModel
+
     End Enum
 
 ''' <summary>

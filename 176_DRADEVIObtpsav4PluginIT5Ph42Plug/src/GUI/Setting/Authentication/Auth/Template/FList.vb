@@ -249,19 +249,19 @@ Public Class FList
         If _IsVLANDetail = True Then
             With objAuthSettingTemplate.Template
                 'Developer Tool
-                If .SimpleAuthenticateMode = V2UserAuth.CAuthSetting.EAuthModeSimple.DeveloperTool Then
+                If .SimpleAuthenticateMode = V2UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode Then
                     Return False
                 End If
                 'Svc-mode
-                If .SimpleAuthenticateMode = V2UserAuth.CAuthSetting.EAuthModeSimple.ServiceMode Then
+                If .SimpleAuthenticateMode = V2UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode Then
                     Return False
                 End If
                 'SES
-                If .SimpleAuthenticateMode = V2UserAuth.CAuthSetting.EAuthModeSimple.SES Then
+                If .SimpleAuthenticateMode = V2UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode Then
                     Return False
                 End If
                 'Solution
-                If .SimpleAuthenticateMode = V2UserAuth.CAuthSetting.EAuthModeSimple.Solution Then
+                If .SimpleAuthenticateMode = V2UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode Then
                     Return False
                 End If
                 ' Simple mode 1 is hidden only for these three device auth types.
@@ -277,7 +277,7 @@ Public Class FList
         Else
             With objAuthSettingTemplate.Template
                 'Developer Tool
-                If .SimpleAuthenticateMode = V2UserAuth.CAuthSetting.EAuthModeSimple.DeveloperTool Then
+                If .SimpleAuthenticateMode = V2UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode Then
                     Return False
                 End If
 
