@@ -187,9 +187,10 @@ Namespace GUI.Main
                     parent.Nodes.Add(node)
                 End If
             Next
-            ' Roots without a child that has a window are dropped.
+            ' Roots without a child that has a window are dropped, but for the admin root, whose state
+            ' the tree's update reads.
             For Each root As TreeNode In tvwFunction.Nodes.Cast(Of TreeNode).ToList()
-                If root.Nodes.Count = 0 AndAlso Not HasView(CType(root.Tag, NodeType)) Then
+                If root.Nodes.Count = 0 AndAlso Not HasView(CType(root.Tag, NodeType)) AndAlso root IsNot m_ParameterInfo.FunctionNodeArray(CParameterInfo.TreeItem_AdminSetting) Then
                     m_ParameterInfo.FunctionNodeArray(Array.IndexOf(m_ParameterInfo.FunctionValueArray, root.Tag)) = Nothing
                     root.Remove()
                 End If

@@ -29,6 +29,26 @@ Public Class CConfirmAdminSequence
         RaiseEvent TakEnd()
     End Sub
     Public Function ConfirmAdmin(ByVal m_DeviceManagementInfo As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo) As Boolean
+        m_LastError = ESDKLIBERROR.NO_ERROR
+        Try
+            If Not Connect(m_DeviceManagementInfo) Then
+                m_LastError = ESDKLIBERROR.CONNECT
+                Return False
+            End If
+            If Not Login() Then
+                m_LastError = ESDKLIBERROR.LOGIN
+                Return False
+            End If
+            Return True
+        Catch ex As Exception
+            m_LastError = ESDKLIBERROR.UNKNOWN
+            Return False
+        Finally
+            Try
+                If Not String.IsNullOrEmpty(m_AuthKey) Then Logout()
+            Catch ex As Exception
+            End Try
+        End Try
     End Function
 
     Public Property Device() As v4.DataObjectV613.CDevice Implements IComExecutable.Device

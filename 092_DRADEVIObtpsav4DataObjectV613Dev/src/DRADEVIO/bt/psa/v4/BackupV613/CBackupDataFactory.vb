@@ -27,6 +27,9 @@ Public Class CBackupDataFactory
 
         _Device.DeviceData = New CDeviceData
         _Device.DeviceDataB01 = New CDeviceData
+        ' The VLAN pages, which a V6.1.3 plug-in's export clears as well.
+        _Device.DeviceDataVLAN = New CDeviceData
+        _Device.DeviceDataB01VLAN = New CDeviceData
         _CommonBackupContainer.MfpDataList.Add(New MfpData.MfpInfo(_DeviceManagementInfo, _Device.Copy))
 
         Return _CommonBackupContainer
@@ -43,6 +46,9 @@ Public Class CBackupDataFactory
 
         _Device.DeviceData = New CDeviceData
         _Device.DeviceDataB01 = New CDeviceData
+        ' The VLAN pages, which a V6.1.3 plug-in's export clears as well.
+        _Device.DeviceDataVLAN = New CDeviceData
+        _Device.DeviceDataB01VLAN = New CDeviceData
         _CommonBackupContainer.MfpDataList.Add(New MfpData.MfpInfo(_DeviceManagementInfo, _Device.Copy))
 
         Return _CommonBackupContainer
@@ -55,6 +61,9 @@ Public Class CBackupDataFactory
 
         _Device.DeviceData = New CDeviceData
         _Device.DeviceDataB01 = New CDeviceData
+        ' The VLAN pages, which a V6.1.3 plug-in's export clears as well.
+        _Device.DeviceDataVLAN = New CDeviceData
+        _Device.DeviceDataB01VLAN = New CDeviceData
         _CommonBackupContainer.MfpDataList.Add(New MfpData.MfpInfo(_DeviceManagementInfo, _Device.Copy))
 
         ' Only system backups stamp BackupDate. The other containers keep the default Date value.

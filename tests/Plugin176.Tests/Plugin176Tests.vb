@@ -1,0 +1,248 @@
+Imports PluginDefine = DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.GUI.Main
+
+''' <summary>
+''' Plug-in 176 as the program drives it (042's OpenDevice: the folders and the device's
+''' management info are set, ConfirmAdmin, then GetDeviceInfoForm, whose window loads the device
+''' when it is shown), against the stand-in device (stubs/OpenApiDevice) started in process with
+''' SdkLibV613.Tests' device-v613.xml.
+''' </summary>
+Public Class Plugin176Tests
+    Implements IDisposable
+
+    Private Const Password As String = "12345678"
+    Private Const CryptoKey As String = "plugin176-tests"
+    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "Plugin176Tests" & Guid.NewGuid().ToString("N"))
+    Private m_Device As OpenApiDevice.DeviceServer
+    Private ReadOnly m_Views As New List(Of Form)
+
+    Public Sub New()
+        Directory.CreateDirectory(m_Folder)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device-v613.xml"), Path.Combine(m_Folder, "device.xml"))
+        m_Device = New OpenApiDevice.DeviceServer(Path.Combine(m_Folder, "device.xml"))
+        m_Device.Start(0)
+    End Sub
+
+    ''' <summary>The stand-in again with account tracks on (device-v613.xml has users only, track mode None).</summary>
+    Private Sub WithTracks()
+        m_Device.Stop()
+        Dim data As New Xml.XmlDocument
+        data.Load(Path.Combine(m_Folder, "device.xml"))
+        data.SelectSingleNode("//AuthSetting/TrackMode/*[local-name()='TrackType']").InnerText = "OnWithUserAuthentication"
+        data.Save(Path.Combine(m_Folder, "device.xml"))
+        m_Device = New OpenApiDevice.DeviceServer(Path.Combine(m_Folder, "device.xml"))
+        m_Device.Start(0)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each view As Form In m_Views
+            view.Dispose()
+        Next
+        m_Device.Stop()
+        Directory.Delete(m_Folder, True)
+    End Sub
+
+    ''' <summary>The plug-in set up as the program sets it up for a device it opens.</summary>
+    Private Function NewPlugin() As CIT5Ph42Plugin
+        Dim plugin As New CIT5Ph42Plugin With {.DataFolderPath = m_Folder & Path.DirectorySeparatorChar, .LogFolderPath = m_Folder, .HelpFolderPath = m_Folder, .CryptoKey = CryptoKey, .MessageBoxTitle = "Plugin176Tests"}
+        Dim dmi As New CDeviceManagementInfo With {.HostAddress = "127.0.0.1:" & m_Device.Port, .RegisterName = "stand-in"}
+        ' As 042's device list gives it (CConverter.BeanToDeviceManagement): every function, loaded by default.
+        For Each func As PluginDefine.CEnumDefine.EFunction In [Enum].GetValues(GetType(PluginDefine.CEnumDefine.EFunction)).Cast(Of PluginDefine.CEnumDefine.EFunction).Distinct()
+            dmi.LoadConfigList.Add(New CLoadConfig(func) With {.CanOperate = plugin.CanOperateFunctionEx(func, dmi.SysObjectId) OrElse plugin.CanOperateFunction(func, dmi.SysObjectId)})
+            dmi.AccessPermissionList.Add(New CAccessPermission(func, True))
+        Next
+        plugin.TargetDeviceManagementInfo = dmi
+        Return plugin
+    End Function
+
+    ''' <summary>
+    ''' Opens the device as the program does after the admin check and shows its window, which
+    ''' loads the device; any dialog on the way is answered with its default button.
+    ''' </summary>
+    Private Function Open(ByVal plugin As CIT5Ph42Plugin) As FDeviceView
+        plugin.TargetDeviceManagementInfo.AdminInfo.Password = Password
+        Dim view As FDeviceView = Assert.IsType(Of FDeviceView)(plugin.GetDeviceInfoForm())
+        m_Views.Add(view)
+        Answering(Sub()
+                      view.Show()
+                      Dim until As Date = Date.Now.AddSeconds(30)
+                      Do While view.TargetDevice Is Nothing AndAlso Date.Now < until
+                          Application.DoEvents()
+                      Loop
+                  End Sub, Sub(dialog) TypePassword(dialog))
+        Assert.NotNull(view.TargetDevice)
+        Return view
+    End Function
+
+    ''' <summary>The first load asks for the administrator password, as a user types it.</summary>
+    Private Shared Sub TypePassword(ByVal dialog As Form, Optional ByVal typed As String = Password)
+        For Each name As String In {"txtPassword_No", "txtPasswordConfirm_No"}
+            For Each box As Control In dialog.Controls.Find(name, True)
+                box.Text = typed
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action while a timer answers the modal dialog on top (the last one opened): answer(form)
+    ''' fills it in, then its default button is pressed. Returns the names of the dialogs answered.
+    ''' </summary>
+    Private Function Answering(ByVal action As Action, Optional ByVal answer As Action(Of Form) = Nothing) As List(Of String)
+        Dim asked As New List(Of String)
+        Dim pressing As New HashSet(Of Form)
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim form As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not pressing.Contains(f))
+                                   If form IsNot Nothing AndAlso form.AcceptButton IsNot Nothing AndAlso form.Enabled Then
+                                       asked.Add(form.Name)
+                                       If answer IsNot Nothing Then answer(form)
+                                       form.BeginInvoke(New Action(Sub()
+                                                                       pressing.Add(form)
+                                                                       form.AcceptButton.PerformClick()
+                                                                       pressing.Remove(form)
+                                                                   End Sub))
+                                   End If
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Stop()
+            timer.Dispose()
+        End Try
+        Return asked
+    End Function
+
+    Private Shared Function Registered(ByVal abbrs As CAbbrCollection) As IEnumerable(Of String)
+        Return abbrs.Cast(Of CAbbr).Where(Function(a) a.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(a) a.Name).ToList()
+    End Function
+
+    Private Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
+        Return Assert.IsType(Of T)(Assert.Single(parent.Controls.Find(name, True)))
+    End Function
+
+    ''' <summary>Selects a node of the function tree by its node type and returns the window it shows.</summary>
+    Private Shared Function ShowFunction(ByVal view As FDeviceView, ByVal nodeType As GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType, ByVal viewName As String) As Form
+        Dim tree As TreeView = Find(Of TreeView)(view, "tvwFunction")
+        tree.SelectedNode = Assert.Single(Flatten(tree.Nodes), Function(n) nodeType.Equals(n.Tag))
+        Application.DoEvents()
+        Return Assert.Single(view.MdiChildren, Function(f) f.GetType().Name = viewName)
+    End Function
+
+    Private Shared Function Flatten(ByVal nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        Return nodes.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(Flatten(n.Nodes)))
+    End Function
+
+    Private Shared Function Column(ByVal list As ListView, ByVal index As Integer) As IEnumerable(Of String)
+        Return list.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(index).Text).ToList()
+    End Function
+
+    <Fact>
+    Public Sub FirstLoadShowsTheAddressBookUsersAndTracks()
+        WithTracks()
+        Dim view As FDeviceView = Open(NewPlugin())
+
+        Assert.Equal({"Sales", "Support", "Accounts"}, Registered(view.TargetDevice.DeviceData.Address.AbbrCollection))
+        Dim abbrView As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Assert.Equal({"Sales", "Support", "Accounts"}, Column(Find(Of ListView)(abbrView, "lstAbbr"), 2))
+        Assert.Equal({"sales@example.com", "support@example.com", "accounts@example.com"}, Column(Find(Of ListView)(abbrView, "lstAbbr"), 4))
+        Dim userView As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Assert.Contains("alice", Column(Find(Of ListView)(userView, "lstUser"), 1))
+        Assert.Contains("bob", Column(Find(Of ListView)(userView, "lstUser"), 1))
+        Dim trackView As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
+        Assert.Equal({"Office", "Lab"}, Column(Find(Of ListView)(trackView, "lstTrack"), 1))
+    End Sub
+
+    <Fact>
+    Public Sub WrongAdminPasswordIsRefused()
+        Dim plugin As CIT5Ph42Plugin = NewPlugin()
+        Dim confirmed As Boolean = True
+        Answering(Sub() confirmed = plugin.ConfirmAdmin("wrong", Nothing))
+        Assert.False(confirmed)
+        Answering(Sub() confirmed = plugin.ConfirmAdmin(Password, Nothing))
+        Assert.True(confirmed)
+
+        ' The window's first load asks for the password too: a wrong one leaves it closed, empty.
+        Dim view As FDeviceView = Assert.IsType(Of FDeviceView)(plugin.GetDeviceInfoForm())
+        m_Views.Add(view)
+        Dim asked As List(Of String) = Answering(Sub()
+                                                     view.Show()
+                                                     Dim until As Date = Date.Now.AddSeconds(30)
+                                                     Do While view.Visible AndAlso Date.Now < until
+                                                         Application.DoEvents()
+                                                     Loop
+                                                 End Sub, Sub(dialog) TypePassword(dialog, "wrong"))
+        Assert.NotEmpty(asked)
+        Assert.False(view.Visible)
+        Assert.Null(view.TargetDevice)
+    End Sub
+
+    <Fact>
+    Public Sub EntryDeletedInTheWindowIsWrittenAndGoneWhenOpenedAgain()
+        WithTracks()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim abbrView As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Find(Of ListView)(abbrView, "lstAbbr").Items(1).Selected = True
+        Find(Of Button)(abbrView, "btnDelete_Acs").PerformClick()
+        Assert.Equal({"Sales", "Accounts"}, Column(Find(Of ListView)(abbrView, "lstAbbr"), 2))
+        Assert.True(Find(Of Button)(view, "btnWrite_AcsD").Enabled)
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"Sales", "Accounts"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
+    End Sub
+
+    ''' <summary>Clicks a menu item of the window (its name is the tail of its text's resource key).</summary>
+    Private Shared Sub ClickMenu(ByVal view As FDeviceView, ByVal name As String)
+        Dim items As Func(Of ToolStripItemCollection, IEnumerable(Of ToolStripMenuItem)) = Nothing
+        items = Function(c) c.OfType(Of ToolStripMenuItem).SelectMany(Function(i) {i}.Concat(items(i.DropDownItems)))
+        Dim item As ToolStripMenuItem = Assert.Single(items(view.MainMenuStrip.Items), Function(i) i.Name = name)
+        Assert.True(item.Enabled, name & " is disabled")
+        item.PerformClick()
+    End Sub
+
+    ''' <summary>Answers a file dialog (Mono's: the file name box is its editable combo box) with a path.</summary>
+    Private Shared Sub TypeFileName(ByVal dialog As Form, ByVal fileName As String)
+        For Each box As ComboBox In Flatten(dialog).OfType(Of ComboBox).Where(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+            box.Text = fileName
+        Next
+    End Sub
+
+    Private Shared Function Flatten(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(Flatten(c)))
+    End Function
+
+    <Fact>
+    Public Sub AddressBookImportedFromABackupFileWithItsKeyAndRefusedWithAWrongKey()
+        Dim plugin As CIT5Ph42Plugin = NewPlugin()
+        Dim view As FDeviceView = Open(plugin)
+        Dim backup As String = Path.Combine(m_Folder, "backup.bin")
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, backup, "backup-key"))
+        Dim abbrView As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Find(Of ListView)(abbrView, "lstAbbr").Items(1).Selected = True
+        Find(Of Button)(abbrView, "btnDelete_Acs").PerformClick()
+
+        ' A wrong key: the file is not read, the window keeps its data.
+        Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_3_0"),
+                                                 Sub(dialog)
+                                                     TypeFileName(dialog, backup)
+                                                     If dialog.Name = "FInputCryptoKey" Then Find(Of TextBox)(dialog, "txtPassword").Text = "wrong"
+                                                 End Sub)
+        Assert.Contains("FInputCryptoKey", asked)
+        Assert.Equal(CEnumDefine.EEditFlag.Deleted, view.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).Single(Function(a) a.Name = "Support").EditFlag)
+
+        ' Its key: the address book of the file is the window's again.
+        Answering(Sub() ClickMenu(view, "MenuItem_0_3_0"),
+                  Sub(dialog)
+                      TypeFileName(dialog, backup)
+                      If dialog.Name = "FInputCryptoKey" Then Find(Of TextBox)(dialog, "txtPassword").Text = "backup-key"
+                  End Sub)
+        Assert.Equal({"Sales", "Support", "Accounts"}, view.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).Where(Function(a) a.IsEntry).Select(Function(a) a.Name))
+    End Sub
+
+End Class
