@@ -28,12 +28,23 @@ Public Class Plugin176Tests
         m_Device.Start(0)
     End Sub
 
-    ''' <summary>The stand-in again with account tracks on (device-v613.xml has users only, track mode None).</summary>
-    Private Sub WithTracks()
+    ''' <summary>
+    ''' The stand-in again with account tracks on (device-v613.xml has users only, track mode None),
+    ''' and with a hard disk when asked (the auth restore needs one).
+    ''' </summary>
+    Private Sub WithTracks(Optional ByVal withHdd As Boolean = False)
         m_Device.Stop()
         Dim data As New Xml.XmlDocument
         data.Load(Path.Combine(m_Folder, "device.xml"))
         data.SelectSingleNode("//AuthSetting/TrackMode/*[local-name()='TrackType']").InnerText = "OnWithUserAuthentication"
+        If withHdd Then
+            ' A device with a hard disk keeps user boxes (none here), which its load then reads.
+            data.SelectSingleNode("//Option/Hdd/*[local-name()='Installed']").InnerText = "true"
+            Dim boxes As Xml.XmlElement = data.CreateElement("UserBoxList")
+            boxes.SetAttribute("List", "BoxInfo")
+            boxes.SetAttribute("Key", "BoxID")
+            data.SelectSingleNode("/Device/Items").AppendChild(boxes)
+        End If
         data.Save(Path.Combine(m_Folder, "device.xml"))
         m_Device = New OpenApiDevice.DeviceServer(Path.Combine(m_Folder, "device.xml"))
         m_Device.Start(0)
@@ -224,6 +235,23 @@ Public Class Plugin176Tests
         Assert.True(plugin.SaveLocalFile(exported, CryptoKey, Path.Combine(m_Folder, "saved.dat"), CryptoKey))
         Dim opened As FDeviceView = Open(NewPlugin("saved.dat"))
         Assert.Equal({"Sales", "Support", "Accounts"}, Registered(opened.TargetDevice.DeviceData.Address.AbbrCollection))
+    End Sub
+
+    <Fact>
+    Public Sub AuthRestoreWritesTheAuthSettingsBackToTheDevice()
+        WithTracks(True)
+        Dim view As FDeviceView = Open(NewPlugin())
+        ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Dim results As New List(Of String)
+        ' The wizard: its confirm page (Start), then its result page (Complete).
+        Assert.Equal({"AuthRestoreWizard", "AuthRestoreWizard"}, Answering(Sub() ClickMenu(view, "MenuItem_0_6"),
+                                                                           Sub(dialog) results.AddRange(dialog.Controls.Find("lblResult_No", True).Select(Function(c) c.Text))))
+        Assert.DoesNotContain("Write Error", Assert.Single(results))
+
+        ' The restore wrote the window's users and tracks to the device again.
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"Office", "Lab"}, reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Where(Function(t) t.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(t) t.TrackSetting.TrackName))
+        Assert.Contains("alice", reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Where(Function(u) u.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(u) u.AuthUserSetting.UserName))
     End Sub
 
     ''' <summary>Clicks a menu item of the window (its name is the tail of its text's resource key).</summary>

@@ -911,11 +911,11 @@ Namespace Address
         ''' <returns></returns>
         ''' <remarks></remarks>
         Public Function IsEntry() As Boolean                                 ''ADD 2010/01/07(X_SPEC_DEVICE) Device DataClass Concept Assignment
-            ' Registered, Add and Modify count as entries and Delete does not. IsEdited counts
-            ' Delete but not Registered. The error states belong only to IsError, and
+            ' Registered, Appended and Modified count as entries and Deleted does not. IsEdited counts
+            ' Deleted but not Registered. The error states belong only to IsError, and
             ' NotRegistered belongs to none of the three.
             Select Case myEditFlag
-                Case EEditFlag.Registered, EEditFlag.Add, EEditFlag.Modify
+                Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
                     Return True
                 Case Else
                     Return False
@@ -929,7 +929,7 @@ Namespace Address
         ''' <remarks></remarks>
         Public Function IsEdited() As Boolean                                 ''ADD 2010/01/07(X_SPEC_DEVICE) Device DataClass Concept Assignment
             Select Case myEditFlag
-                Case EEditFlag.Add, EEditFlag.Modify, EEditFlag.Delete
+                Case EEditFlag.Appended, EEditFlag.Modified, EEditFlag.Deleted
                     Return True
                 Case Else
                     Return False
@@ -944,7 +944,7 @@ Namespace Address
         Public Function IsError() As Boolean                                 ''ADD 2010/01/07(X_SPEC_DEVICE) Device DataClass Concept Assignment
             'ADD 2010/01/29
             Select Case myEditFlag
-                Case EEditFlag.ErrorAdd, EEditFlag.ErrorModify
+                Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
                     Return True
                 Case Else
                     Return False

@@ -632,15 +632,15 @@ Namespace Address
         ''' 編集エントリー判定
         ''' </summary>
         ''' <returns>
-        ''' True：　Registered、Update、Add
+        ''' True：　Registered、Modified、Appended
         ''' 
         ''' False：　上記以外のステータス
         ''' </returns>
         ''' <remarks></remarks>
         Public Function IsEntry() As Boolean
-            ' This accepts the same states as IsEdited: Add, Update and Registered.
+            ' An entry is one the device holds or will hold: Appended, Modified and Registered.
             Select Case myEditFlag
-                Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Update, CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
                     Return True
                 Case Else
                     Return False
@@ -652,14 +652,14 @@ Namespace Address
         ''' </summary>
         ''' <returns>
         ''' Trueの場合、
-        ''' Registered
-        ''' Update
-        ''' Add
+        ''' Modified
+        ''' Appended
+        ''' Deleted
         ''' </returns>
         ''' <remarks></remarks>
         Public Function IsEdited() As Boolean
             Select Case myEditFlag
-                Case CEnumDefine.EEditFlag.Update, CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Deleted
                     Return True
                 Case Else
                     Return False
@@ -672,10 +672,10 @@ Namespace Address
         ''' <returns>
         ''' [Trueの場合]
         ''' Registered
-        ''' Update
-        ''' Add
-        ''' TxError
-        ''' DeleteError
+        ''' Modified
+        ''' Appended
+        ''' OnError
+        ''' OnErrorDuplicate
         ''' [Falseの場合]
         ''' IF含む上記以外のステータス
         ''' </returns>
@@ -701,7 +701,7 @@ Namespace Address
         Public Function IsError() As Boolean
             ' Only the two write-failure states count as errors here.
             Select Case myEditFlag
-                Case CEnumDefine.EEditFlag.ErrorTx, CEnumDefine.EEditFlag.ErrorDelete
+                Case CEnumDefine.EEditFlag.OnError, CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return True
                 Case Else
                     Return False

@@ -358,10 +358,10 @@ Namespace Address
         ''' <returns>validate結果</returns>
         ''' <remarks></remarks>
         Public Function IsEntry() As Boolean
-            ' Del is not an entry, though IsEdited counts it as edited. The error states are not
+            ' Deleted is not an entry, though IsEdited counts it as edited. The error states are not
             ' entries either.
             Select Case myEditFlag
-                Case EEditFlag.Add, EEditFlag.Edit, EEditFlag.Registered
+                Case EEditFlag.Appended, EEditFlag.Modified, EEditFlag.Registered
                     Return True
                 Case Else
                     Return False
@@ -369,7 +369,7 @@ Namespace Address
         End Function
 
         ''' <summary>
-        ''' EditFlagが編集状態(Add/Edit/Del)であるかを返す
+        ''' EditFlagが編集状態(Appended/Modified/Deleted)であるかを返す
         ''' </summary>
         ''' <returns>validate結果</returns>
         ''' <remarks></remarks>
@@ -377,7 +377,7 @@ Namespace Address
             ' Registered is not an edit. Del counts as an edit so that a pending deletion is still
             ' treated as a change.
             Select Case myEditFlag
-                Case EEditFlag.Add, EEditFlag.Edit, EEditFlag.Del
+                Case EEditFlag.Appended, EEditFlag.Modified, EEditFlag.Deleted
                     Return True
                 Case Else
                     Return False
@@ -393,7 +393,7 @@ Namespace Address
             ' Only these two states count as errors. NotRegistered and the normal states all
             ' return False.
             Select Case myEditFlag
-                Case EEditFlag.ErrorDel, EEditFlag.ErrorRecovery
+                Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
                     Return True
                 Case Else
                     Return False
@@ -407,7 +407,7 @@ Namespace Address
         ''' <returns>validate結果</returns>
         ''' <remarks></remarks>
         Public Function IsExist() As Boolean
-            ' True for Add, Edit, Registered, ErrorDel and ErrorRecovery. False for NotRegistered
+            ' True for Appended, Modified, Registered, OnError and OnErrorDuplicate. False for NotRegistered
             ' and Del. Or evaluates both calls, which is harmless because neither has side
             ' effects.
             Return IsEntry() Or IsError()

@@ -791,7 +791,7 @@ Namespace UserAuth
 		''' </summary>
 		Public Function IsError() As Boolean
 			Select Case Me.myEditFlag
-				Case EEditFlag.AddError, EEditFlag.UpdateError
+				Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
 					Return True
 				Case Else
 					Return False
@@ -813,7 +813,7 @@ Namespace UserAuth
 
 		Public Function IsServerError() As Boolean
 			Select Case Me.myServerEditFlag
-				Case EEditFlag.AddError, EEditFlag.UpdateError
+				Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
 					Return True
 				Case Else
 					Return False
@@ -831,7 +831,7 @@ Namespace UserAuth
 
 		Public Function IsServerDetailError() As Boolean
 			Select Case Me.myServerDetailEditFlag
-				Case EEditFlag.AddError, EEditFlag.UpdateError
+				Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
 					Return True
 				Case Else
 					Return False
@@ -849,7 +849,7 @@ Namespace UserAuth
 
 		Public Function IsServerDownError() As Boolean
 			Select Case Me.myServerDownEditFlag
-				Case EEditFlag.AddError, EEditFlag.UpdateError
+				Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
 					Return True
 				Case Else
 					Return False
@@ -867,7 +867,7 @@ Namespace UserAuth
 
 		Public Function IsJobExecutionError() As Boolean
 			Select Case Me.myJobExecutionEditFlag
-				Case EEditFlag.AddError, EEditFlag.UpdateError
+				Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
 					Return True
 				Case Else
 					Return False
@@ -885,7 +885,7 @@ Namespace UserAuth
 		'２次元バーコード認証源用
 		Public Function IsExtensionServerError() As Boolean
 			Select Case Me.myExtensionServerEditFlag
-				Case EEditFlag.AddError, EEditFlag.UpdateError
+				Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
 					Return True
 				Case Else
 					Return False

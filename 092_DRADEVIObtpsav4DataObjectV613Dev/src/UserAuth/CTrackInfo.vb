@@ -132,7 +132,7 @@ Namespace UserAuth
             Select Case Me.myEditFlag
                 ' True for Registered, Edited, NoChanged and Deleted. NotRegistered and the error
                 ' flags give False.
-                Case PS.EEditFlag.Registered, PS.EEditFlag.Edited, PS.EEditFlag.NoChanged, PS.EEditFlag.Deleted
+                Case PS.EEditFlag.Registered, PS.EEditFlag.Modified, PS.EEditFlag.Appended, PS.EEditFlag.Deleted
                     Return True
                 Case Else
             End Select
@@ -148,8 +148,8 @@ Namespace UserAuth
         Public Function IsEdited() As Boolean
             ' 編集フラグを取得する
             Select Case Me.myEditFlag
-                ' Unlike IsEntry, Deleted is not included, so a deleted track gives False here.
-                Case PS.EEditFlag.Registered, PS.EEditFlag.Edited, PS.EEditFlag.NoChanged
+                ' Unlike IsEntry, Registered is not included, so an unchanged loaded track gives False here.
+                Case PS.EEditFlag.Modified, PS.EEditFlag.Appended, PS.EEditFlag.Deleted
                     Return True
                 Case Else
             End Select
@@ -166,7 +166,7 @@ Namespace UserAuth
             ' 編集フラグを取得する
             Select Case Me.myEditFlag
                 ' Both Error and Deleted_Error count as errors.
-                Case PS.EEditFlag.Deleted_Error, PS.EEditFlag.Error
+                Case PS.EEditFlag.OnError, PS.EEditFlag.OnErrorDuplicate
                     Return True
                 Case Else
             End Select

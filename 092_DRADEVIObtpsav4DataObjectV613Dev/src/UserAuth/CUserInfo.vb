@@ -139,7 +139,7 @@ Namespace UserAuth
         Public Function IsEntry() As Boolean
             Select Case Me.myEditFlag
                 ' Deleted still counts as an entry. NotRegistered and the invalid states do not.
-                Case EEditFlag.Appended, EEditFlag.Edited, EEditFlag.Deleted, EEditFlag.Registered
+                Case EEditFlag.Appended, EEditFlag.Modified, EEditFlag.Deleted, EEditFlag.Registered
                     Return True
                 Case Else
                     Return False
@@ -152,7 +152,7 @@ Namespace UserAuth
             Select Case Me.myEditFlag
                 ' Same states as IsEntry minus Registered, so an unchanged registered record is
                 ' not counted as edited.
-                Case EEditFlag.Appended, EEditFlag.Edited, EEditFlag.Deleted
+                Case EEditFlag.Appended, EEditFlag.Modified, EEditFlag.Deleted
                     Return True
                 Case Else
                     Return False
@@ -161,7 +161,7 @@ Namespace UserAuth
         Public Function IsError() As Boolean
             Select Case Me.myEditFlag
                 ' An add or edit holding invalid values. IsEntry returns False for these.
-                Case EEditFlag.AppendWithInvalid, EEditFlag.EditedWithInvalid
+                Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
                     Return True
                 Case Else
                     Return False
