@@ -171,6 +171,9 @@ Public Class Plugin176Tests
         Assert.Contains("bob", Column(Find(Of ListView)(userView, "lstUser"), 1))
         Dim trackView As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
         Assert.Equal({"Office", "Lab"}, Column(Find(Of ListView)(trackView, "lstTrack"), 1))
+        Dim deviceView As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.DeviceSystemType, "MfpDeviceInfo")
+        Assert.Contains("127.0.0.1:" & m_Device.Port, Column(Find(Of ListView)(deviceView, "lstDeviceBasicInfo"), 1))
+        ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.DeviceCounterType, "MfpCounterInfo")
     End Sub
 
     <Fact>

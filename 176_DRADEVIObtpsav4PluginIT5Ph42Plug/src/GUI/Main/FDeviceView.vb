@@ -202,7 +202,8 @@ Namespace GUI.Main
 
         Private Shared Function HasView(ByVal nodeType As NodeType) As Boolean
             Select Case nodeType
-                Case NodeType.AuthAccountType, NodeType.AuthUserType, _
+                Case NodeType.DeviceSystemType, NodeType.DeviceCounterType, _
+                     NodeType.AuthAccountType, NodeType.AuthUserType, _
                      NodeType.AddressRootType, NodeType.AddressSpeedDialType, NodeType.AddressGroupType
                     Return True
             End Select
@@ -213,6 +214,10 @@ Namespace GUI.Main
             Dim info As CDeviceManagementInfo = Me.TargetDeviceManagementInfo
             Dim device As DataObjectV613.CDevice = Me.TargetDevice
             Select Case nodeType
+                Case NodeType.DeviceSystemType
+                    Return New MdiChild.DeviceInfo.MfpDeviceInfo(info, device, m_ParameterInfo)
+                Case NodeType.DeviceCounterType
+                    Return New MdiChild.DeviceInfo.MfpCounterInfo(info, device, m_ParameterInfo)
                 Case NodeType.AuthAccountType
                     Return New MdiChild.AuthSetting.MfpTrackSetting(info, device, m_ParameterInfo)
                 Case NodeType.AuthUserType

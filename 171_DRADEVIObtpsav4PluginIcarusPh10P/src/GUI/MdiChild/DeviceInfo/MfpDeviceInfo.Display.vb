@@ -1,4 +1,9 @@
+' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined.
+#If IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
+#End If
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 
 Namespace GUI.MdiChild.DeviceInfo

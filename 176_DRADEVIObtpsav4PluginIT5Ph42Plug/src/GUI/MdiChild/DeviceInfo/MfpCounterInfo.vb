@@ -53,7 +53,7 @@ Public Class MfpCounterInfo
         'ListView設定
         CFormUtility.SetListViewStyle(Me.lstCounter, Nothing, Nothing, False)
         'ListViewのコラム再取得
-        CDeviceCounterInfo.ResetListColumns(m_ParameterInfo.DeviceCounterInfoColumn, lstCounter)
+        Utility.CDeviceCounterInfo.ResetListColumns(m_ParameterInfo.DeviceCounterInfoColumn, lstCounter)
 
         Dim intSumColumnWidth As Integer = 0
         ' This is the width left over for the last column.
@@ -130,7 +130,7 @@ Public Class MfpCounterInfo
         Dim lngPaperSheetTotal As Long
         ' The fixed rows in this totals block show GetByType exactly as returned, including a
         ' negative value. Unlike the loops further down, no row here is filtered out.
-        lngPaperSheetTotal = totalCounterInfoList.GetByType(CTotalCounterInfoList.ETotalCounterType2.PageTotal)
+        lngPaperSheetTotal = totalCounterInfoList.GetByType(CTotalCounterInfoList.ETotalCounterType2.PrintPageTotal)
         item.SubItems.Add(Convert.ToString(lngPaperSheetTotal))
 
         item = Me.lstCounter.Items.Add("")
@@ -300,10 +300,10 @@ Public Class MfpCounterInfo
                 item.SubItems.Add(fullcCounterHeader)
                 blackCounterTitles = ""
                 fullcCounterHeader = ""
-                ' On mono machines, Total and Total_Large use the shared total labels instead of
+                ' On mono machines, the black-and-white total and large counters use the shared total labels instead of
                 ' the copy-specific keys. The print and scan/fax loops below apply the same rule.
-                If (isQB) AndAlso ((copytype = CCopyCounterInfoList.ETotalCopyCounterType.Total) OrElse (copytype = CCopyCounterInfoList.ETotalCopyCounterType.Total_Large)) Then
-                    If copytype = CCopyCounterInfoList.ETotalCopyCounterType.Total Then
+                If (isQB) AndAlso ((copytype = CCopyCounterInfoList.ETotalCopyCounterType.BwTotal) OrElse (copytype = CCopyCounterInfoList.ETotalCopyCounterType.BwLarge)) Then
+                    If copytype = CCopyCounterInfoList.ETotalCopyCounterType.BwTotal Then
                         item.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_Total", "", ""))
                     Else
                         item.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_TotalLarge", "", ""))
@@ -329,8 +329,8 @@ Public Class MfpCounterInfo
                     item.SubItems.Add(fullcCounterHeader)
                     blackCounterTitles = ""
                     fullcCounterHeader = ""
-                    If (isQB) AndAlso ((printtype = CPrintCounterInfoList.ETotalPrintCounterType.Total) OrElse (printtype = CPrintCounterInfoList.ETotalPrintCounterType.Total_Large)) Then
-                        If printtype = CPrintCounterInfoList.ETotalPrintCounterType.Total Then
+                    If (isQB) AndAlso ((printtype = CPrintCounterInfoList.ETotalPrintCounterType.BwTotal) OrElse (printtype = CPrintCounterInfoList.ETotalPrintCounterType.BwLarge)) Then
+                        If printtype = CPrintCounterInfoList.ETotalPrintCounterType.BwTotal Then
                             item.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_Total", "", ""))
                         Else
                             item.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_TotalLarge", "", ""))
@@ -350,8 +350,8 @@ Public Class MfpCounterInfo
                     item.SubItems.Add(fullcCounterHeader)
                     blackCounterTitles = ""
                     fullcCounterHeader = ""
-                    If (isQB) AndAlso ((printtype = CPrintCounterInfoList.ETotalPrintCounterTypeA4.Total) OrElse (printtype = CPrintCounterInfoList.ETotalPrintCounterTypeA4.Total_Large)) Then
-                        If printtype = CPrintCounterInfoList.ETotalPrintCounterTypeA4.Total Then
+                    If (isQB) AndAlso ((printtype = CPrintCounterInfoList.ETotalPrintCounterTypeA4.BwTotal) OrElse (printtype = CPrintCounterInfoList.ETotalPrintCounterTypeA4.BwLarge)) Then
+                        If printtype = CPrintCounterInfoList.ETotalPrintCounterTypeA4.BwTotal Then
                             item.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_Total", "", ""))
                         Else
                             item.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_TotalLarge", "", ""))
@@ -376,8 +376,8 @@ Public Class MfpCounterInfo
                     item.SubItems.Add(fullcCounterHeader)
                     blackCounterTitles = ""
                     fullcCounterHeader = ""
-                    If (isQB) AndAlso ((scantype = CScanFaxCounterInfoList.ETotalScanFaxCounterType.Total) OrElse (scantype = CScanFaxCounterInfoList.ETotalScanFaxCounterType.Total_Large)) Then
-                        If scantype = CScanFaxCounterInfoList.ETotalScanFaxCounterType.Total Then
+                    If (isQB) AndAlso ((scantype = CScanFaxCounterInfoList.ETotalScanFaxCounterType.DocumentReadTotal) OrElse (scantype = CScanFaxCounterInfoList.ETotalScanFaxCounterType.DocumentReadLarge)) Then
+                        If scantype = CScanFaxCounterInfoList.ETotalScanFaxCounterType.DocumentReadTotal Then
                             item.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_Total", "", ""))
                         Else
                             item.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_TotalLarge", "", ""))
@@ -402,8 +402,8 @@ Public Class MfpCounterInfo
                     item.SubItems.Add(solrovikSBlackCounterTitles)
                     blackCounterTitles = ""
                     solrovikSBlackCounterTitles = ""
-                    If (isQB) AndAlso ((scantype = CScanFaxCounterInfoList.ETotalScanFaxCounterTypeForSolrovikS.Total) OrElse (scantype = CScanFaxCounterInfoList.ETotalScanFaxCounterTypeForSolrovikS.Total_Large)) Then
-                        If scantype = CScanFaxCounterInfoList.ETotalScanFaxCounterTypeForSolrovikS.Total Then
+                    If (isQB) AndAlso ((scantype = CScanFaxCounterInfoList.ETotalScanFaxCounterTypeForSolrovikS.DocumentReadTotal) OrElse (scantype = CScanFaxCounterInfoList.ETotalScanFaxCounterTypeForSolrovikS.DocumentReadLarge)) Then
+                        If scantype = CScanFaxCounterInfoList.ETotalScanFaxCounterTypeForSolrovikS.DocumentReadTotal Then
                             item.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_Total", "", ""))
                         Else
                             item.SubItems.Add(CResource.GetResource("Message_Counter_TotalCounter_TotalLarge", "", ""))
@@ -428,7 +428,7 @@ Public Class MfpCounterInfo
         item = Me.lstCounter.Items.Add(blackCounterTitles)
         item.SubItems.Add(fullcCounterTitles)
         item.SubItems.Add(noneCounterHeader)
-        lngPaperSheetTotal = blackCounterInfoList.GetByType(CPaperSheetInfoList.EPaperSheetType.PageTotal)
+        lngPaperSheetTotal = blackCounterInfoList.GetByType(CPaperSheetInfoList.EPaperSheetType.PrintPageTotal)
         item.SubItems.Add(Convert.ToString(lngPaperSheetTotal))
 
         'ブラック＆ホワイト機の場合、総合計だけ出力
@@ -436,13 +436,13 @@ Public Class MfpCounterInfo
             item = Me.lstCounter.Items.Add("")
             item.SubItems.Add(fullcCounterHeader)
             item.SubItems.Add(noneCounterHeader)
-            lngPaperSheetTotal = fullColorCounterInfoList.GetByType(CPaperSheetInfoList.EPaperSheetType.PageTotal)
+            lngPaperSheetTotal = fullColorCounterInfoList.GetByType(CPaperSheetInfoList.EPaperSheetType.PrintPageTotal)
             item.SubItems.Add(Convert.ToString(lngPaperSheetTotal))
 
             item = Me.lstCounter.Items.Add("")
             item.SubItems.Add(doubleCounterHeader)
             item.SubItems.Add(noneCounterHeader)
-            lngPaperSheetTotal = doubleColorCounterInfoList.GetByType(CPaperSheetInfoList.EPaperSheetType.PageTotal)
+            lngPaperSheetTotal = doubleColorCounterInfoList.GetByType(CPaperSheetInfoList.EPaperSheetType.PrintPageTotal)
             item.SubItems.Add(Convert.ToString(lngPaperSheetTotal))
         End If
 

@@ -118,21 +118,21 @@ Partial Public Class MfpDeviceInfo
         ' 2 for out of paper, jam and out of toner. Every index returned must exist in the
         ' imgStatus image stream.
         Select Case currentStatus
-            Case v4DeviceObj.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.dps_idle 'ｱｲﾄﾞﾙ中
+            Case v4DeviceObj.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Ready 'ｱｲﾄﾞﾙ中
                 Return 0
-            Case v4DeviceObj.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.dps_printing '印刷中
+            Case v4DeviceObj.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.NotReady '印刷中
                 Return 0
-            Case v4DeviceObj.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.dps_out_of_paper '用紙切れ
+            Case v4DeviceObj.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Fatal '用紙切れ
                 Return 2
-            Case v4DeviceObj.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.dps_paper_jam 'ジャム
+            Case v4DeviceObj.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Error1 'ジャム
                 Return 2
-            Case v4DeviceObj.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.dps_out_of_toner 'トナー切れ
+            Case v4DeviceObj.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Attention 'トナー切れ
                 Return 2
-            Case v4DeviceObj.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.dps_required_maintenance 'メンテナンスエラー
+            Case v4DeviceObj.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Error2 'メンテナンスエラー
                 Return 0
-            Case v4DeviceObj.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.dps_warmup 'ウォームアップ中
+            Case v4DeviceObj.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Caution 'ウォームアップ中
                 Return 1
-            Case v4DeviceObj.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.dps_other_error 'その他のエラー
+            Case v4DeviceObj.Device.AdminInfo.Status.CPrinterStatus.EDevicePrinterStatus.Unknown 'その他のエラー
                 Return 0
             Case Else
                 Return 0
@@ -151,21 +151,21 @@ Partial Public Class MfpDeviceInfo
         ' warm-up, 2 for out of paper, jam and out of toner, and 0 for every other value,
         ' including unlisted ones.
         Select Case currentStatus
-            Case v4DeviceObj.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.dss_idle 'ｱｲﾄﾞﾙ中
+            Case v4DeviceObj.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Ready 'ｱｲﾄﾞﾙ中
                 Return 0
-            Case v4DeviceObj.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.dss_Storing
+            Case v4DeviceObj.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.NotReady
                 Return 0
-            Case v4DeviceObj.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.dss_out_of_paper '用紙切れ
+            Case v4DeviceObj.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Fatal '用紙切れ
                 Return 2
-            Case v4DeviceObj.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.dss_paper_jam 'ジャム
+            Case v4DeviceObj.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Error1 'ジャム
                 Return 2
-            Case v4DeviceObj.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.dss_out_of_toner 'トナー切れ
+            Case v4DeviceObj.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Attention 'トナー切れ
                 Return 2
-            Case v4DeviceObj.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.dss_required_maintenance 'メンテナンスエラー
+            Case v4DeviceObj.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Error2 'メンテナンスエラー
                 Return 0
-            Case v4DeviceObj.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.dss_warmup 'ウォームアップ中
+            Case v4DeviceObj.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Caution 'ウォームアップ中
                 Return 1
-            Case v4DeviceObj.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.dss_other_error 'その他のエラー
+            Case v4DeviceObj.Device.AdminInfo.Status.CScannerStatus.EDeviceScannerStatus.Unknown 'その他のエラー
                 Return 0
             Case Else
                 Return 0
