@@ -589,9 +589,9 @@ Partial Public Class MfpUserSetting
                 ElseIf objUserInfo.Equals(GetOriginalInfo(intObjectIndex)) Then
                     'For IDM_PS_40_02
                     'For IDM_PS_40_05
-                    objUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified
-                Else
                     objUserInfo.EditFlag = CEnumDefine.EEditFlag.Registered
+                Else
+                    objUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified
                 End If
             End If
         Next
@@ -762,9 +762,9 @@ Partial Public Class MfpUserSetting
                 ElseIf .EditUserInfo.Equals(Me.GetOriginalInfo(intIndex)) Then
                     'For IDM_PS_40_02
                     'For IDM_PS_40_05
-                    .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified
-                Else
                     .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Registered
+                Else
+                    .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified
                 End If
                 'For IDM_PS_40_02
                 'For IDM_PS_40_05
