@@ -347,6 +347,32 @@ Public Class Plugin035Tests
     End Sub
 
     <Fact>
+    Public Sub TrackAddedInItsPageIsWrittenBesideTheLoadedOnes()
+        ' The program's track templates (Systemdata\Template\Template.xml beside the data folder).
+        Dim plugin As CDenebRENNEVOPh10Plugin = NewPlugin()
+        plugin.DataFolderPath = Path.Combine(m_Folder, "Data") & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(plugin.DataFolderPath)
+        Dim templates As PluginDefine.Template.CTemplate = PluginDefine.Template.CTemplate.CreateInstance(Path.Combine(m_Folder, "Template", "Template.xml"))
+        templates.TrackTemplateListV50.Add(New PluginDefine.Template.CTrackSettingTemplateV50 With {.TemplateName = "Standard", .IsDefault = True})
+        templates.Save()
+        Dim view As FDeviceView = Open(plugin)
+
+        ' The tracks page's Add: the template list, then the track's editor.
+        Dim trackView As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
+        Dim asked As List(Of String) = Answering(Sub() Find(Of Button)(trackView, "btnAdd_AcsD").PerformClick(),
+                                                 Sub(dialog)
+                                                     If dialog.Name = "FEdit" Then Find(Of TextBox)(dialog, "txtTrackName").Text = "Design"
+                                                 End Sub)
+        Assert.Equal({"FList", "FEdit"}, asked)
+        view.SetMenuEnabled()
+        Answering(Sub() Assert.True(view.WriteDevice()))
+
+        ' The loaded tracks stay; the new one is created beside them.
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"Office", "Lab", "Design"}, reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Select(Function(t) t.TrackSetting.TrackName))
+    End Sub
+
+    <Fact>
     Public Sub SpeedDialsOfAnOldDeviceAreAddedToTheFreeNumbersAndWritten()
         ' The old device (stubs/OldDeviceImport): a PI3502 at 127.0.0.1 whose export holds two entries.
         Dim oldDevices As String = Path.Combine(m_Folder, "old")

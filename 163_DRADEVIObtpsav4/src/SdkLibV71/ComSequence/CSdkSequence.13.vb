@@ -63,10 +63,10 @@ Namespace SdkLibV71.ComSequence
 
 					tmpTrackInfo = _TrackInfoCollection(i)
 
-					' Only entries flagged Edit are sent. The progress text still uses the index
+					' Only entries flagged Appended are sent. The progress text still uses the index
 					' over the whole collection, so numbers can skip, e.g. "3/10" followed by
 					' "7/10".
-					If tmpTrackInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
+					If tmpTrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
 
 						RaiseEvent NowExcutingStatus(progPhase & (i + 1) & progPhaseNum)
 

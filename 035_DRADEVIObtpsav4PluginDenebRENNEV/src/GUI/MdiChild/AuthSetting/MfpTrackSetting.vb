@@ -393,7 +393,7 @@ Namespace GUI.MdiChild.AuthSetting
 				Dim fue As FEdit = New FEdit(m_ParameterInfo, m_DeviceInfo, True)
 
 				With objTrack
-					' The new entry is Empty while in the dialog. It becomes Entry with
+					' The new entry is Empty while in the dialog. It becomes Appended with
 					' IsDisplayValue True only when confirmed.
 					.IsDisplayValue = False
 					.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
@@ -412,7 +412,7 @@ Namespace GUI.MdiChild.AuthSetting
 					If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 
 						'編集後の値を追加する
-						.EditTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Entry
+						.EditTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
 						.EditTrackInfo.IsDisplayValue = True
 						' GetDataCount returns myEntryCount, and the new entry is assumed to be
 						' the last row. Example: 4 entries select row 3, which is right only while
