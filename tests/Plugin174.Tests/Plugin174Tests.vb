@@ -48,7 +48,7 @@ Public Class Plugin174Tests
     End Sub
 
     ''' <summary>The plug-in set up as the program sets it up for a device it opens.</summary>
-    Private Function NewPlugin() As CIT5Ph33Plugin
+    Private Function NewPlugin(Optional ByVal localFileName As String = Nothing) As CIT5Ph33Plugin
         Dim plugin As New CIT5Ph33Plugin With {.DataFolderPath = m_Folder & Path.DirectorySeparatorChar, .LogFolderPath = m_Folder, .HelpFolderPath = m_Folder, .CryptoKey = CryptoKey, .MessageBoxTitle = "Plugin174Tests"}
         Dim dmi As New CDeviceManagementInfo With {.HostAddress = "127.0.0.1:" & m_Device.Port, .RegisterName = "stand-in"}
         ' As 042's device list gives it (CConverter.BeanToDeviceManagement): every function, loaded by default.
@@ -56,6 +56,10 @@ Public Class Plugin174Tests
             dmi.LoadConfigList.Add(New CLoadConfig(func) With {.CanOperate = plugin.CanOperateFunctionEx(func, dmi.SysObjectId) OrElse plugin.CanOperateFunction(func, dmi.SysObjectId)})
             dmi.AccessPermissionList.Add(New CAccessPermission(func, True))
         Next
+        If localFileName IsNot Nothing Then
+            dmi.IsLocalFileManagement = True
+            dmi.LocalFileName = localFileName
+        End If
         plugin.TargetDeviceManagementInfo = dmi
         Return plugin
     End Function
@@ -156,6 +160,21 @@ Public Class Plugin174Tests
         Assert.Contains("bob", Column(Find(Of ListView)(userView, "lstUser"), 1))
         Dim trackView As Form = ShowFunction(view, CIT5Ph33PluginTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
         Assert.Equal({"Office", "Lab"}, Column(Find(Of ListView)(trackView, "lstTrack"), 1))
+    End Sub
+
+    <Fact>
+    Public Sub LocalFileSavedAndOpenedAgainGivesTheSameData()
+        Dim plugin As CIT5Ph33Plugin = NewPlugin()
+        Dim view As FDeviceView = Open(plugin)
+        Dim exported As String = Path.Combine(m_Folder, "exported.dat")
+        ' A name the device does not hold: what opens is the file's.
+        view.TargetDevice.DeviceDataB02.Address.AbbrCollection(1).Name = "Service desk"
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, exported, CryptoKey))
+
+        Assert.True(plugin.SaveLocalFile(exported, CryptoKey, Path.Combine(m_Folder, "saved.dat"), CryptoKey))
+        Dim opened As FDeviceView = Open(NewPlugin("saved.dat"))
+        Assert.Equal({"Sales", "Service desk", "Accounts"}, Registered(opened.TargetDevice.DeviceData.Address.AbbrCollection))
+        Assert.Equal({"alice", "bob"}, opened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName))
     End Sub
 
     <Fact>
