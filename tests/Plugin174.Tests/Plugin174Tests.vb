@@ -359,4 +359,29 @@ Public Class Plugin174Tests
         Assert.Equal({"Sales", "Support", "Accounts"}, view.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).Where(Function(a) a.IsEntry).Select(Function(a) a.Name))
     End Sub
 
+    <Fact>
+    Public Sub AuthRestoreWritesTheBackupsAuthSettingsToTheDevice()
+        ' A backup file taken with the plug-in's key.
+        Dim plugin As CIT5Ph33Plugin = NewPlugin()
+        Dim backedUp As FDeviceView = Open(plugin)
+        Dim backup As String = Path.Combine(m_Folder, "backup.bin")
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(backedUp.TargetDevice, plugin.TargetDeviceManagementInfo, backup, CryptoKey))
+
+        Dim view As FDeviceView = Open(NewPlugin())
+        ShowFunction(view, CIT5Ph33PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        ' The backup file and its key, then the wizard: its confirm page, then its result page.
+        Dim results As New List(Of String)
+        Assert.Equal({"", "FInputCryptoKey", "AuthRestoreWizard", "AuthRestoreWizard"}, Answering(Sub() ClickMenu(view, "MenuItem_0_6"),
+                                                                                             Sub(dialog)
+                                                                                                 TypeFileName(dialog, backup)
+                                                                                                 If dialog.Name = "FInputCryptoKey" Then Find(Of TextBox)(dialog, "txtPassword").Text = CryptoKey
+                                                                                                 results.AddRange(dialog.Controls.Find("lblResult_No", True).Select(Function(c) c.Text))
+                                                                                             End Sub))
+        Assert.NotEqual(Library.CResource.GetResource("Message_WriteError", "", ""), Assert.Single(results))
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        ' The restore deletes the users and registers the backup's again.
+        Assert.Equal({"alice", "bob"}, reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Where(Function(u) u.AuthUserSetting.UserType = "User").Select(Function(u) u.AuthUserSetting.UserName))
+    End Sub
+
 End Class

@@ -391,7 +391,7 @@ Namespace GUI.Main
         ''' Restores the auth settings of a backup file (*.bin, asked with its crypto key) of this
         ''' device to the device through the auth restore wizard, and shows what the device holds after it.
         ''' </summary>
-        Private Sub ImportAuthSettingFromFile(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileImportFromFileAll.Click
+        Private Sub ImportAuthSettingFromFile(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileImportFromFileAll.Click, mnuAuthRestore.Click
             Dim import As New FileIO.CFileImport(Me)
             Dim device As DataObjectV67.CDevice = Nothing
             If Not import.ExecuteImportAuthSetting(device, Me.TargetDevice, Me.TargetDeviceManagementInfo, m_Plugin.HelpFolderPath) Then
@@ -402,18 +402,6 @@ Namespace GUI.Main
                 Return
             End If
             Dim control As New AuthRestore.AuthRestoreControl(Me.TargetDeviceManagementInfo, device, Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath, import.bDeviceConflict, import.CanUseAuthDevice, False, False)
-            If Not control.Execute() Then Return
-            Me.TargetDeviceManagementInfo = control.ResultManagementInfo
-            Me.TargetDevice = control.ResultDevice
-            BuildFunctionTree()
-        End Sub
-
-        ''' <summary>
-        ''' Restores the auth settings of the window's data to the device (the auth restore wizard)
-        ''' and shows what the device holds after it.
-        ''' </summary>
-        Private Sub RestoreAuthSetting(ByVal sender As Object, ByVal e As EventArgs) Handles mnuAuthRestore.Click
-            Dim control As New AuthRestore.AuthRestoreControl(Me.TargetDeviceManagementInfo, Me.TargetDevice, Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath, False, True, False, False)
             If Not control.Execute() Then Return
             Me.TargetDeviceManagementInfo = control.ResultManagementInfo
             Me.TargetDevice = control.ResultDevice
