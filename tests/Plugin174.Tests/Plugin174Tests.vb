@@ -362,6 +362,7 @@ Public Class Plugin174Tests
     <Fact>
     Public Sub AuthRestoreWritesTheBackupsAuthSettingsToTheDevice()
         ' A backup file taken with the plug-in's key.
+        WithTracks()
         Dim plugin As CIT5Ph33Plugin = NewPlugin()
         Dim backedUp As FDeviceView = Open(plugin)
         Dim backup As String = Path.Combine(m_Folder, "backup.bin")
@@ -380,8 +381,9 @@ Public Class Plugin174Tests
         Assert.NotEqual(Library.CResource.GetResource("Message_WriteError", "", ""), Assert.Single(results))
 
         Dim reopened As FDeviceView = Open(NewPlugin())
-        ' The restore deletes the users and registers the backup's again.
+        ' The restore deletes the users and tracks and registers the backup's again.
         Assert.Equal({"alice", "bob"}, reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Where(Function(u) u.AuthUserSetting.UserType = "User").Select(Function(u) u.AuthUserSetting.UserName))
+        Assert.Equal({"Office", "Lab"}, reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Where(Function(t) t.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(t) t.TrackSetting.TrackName))
     End Sub
 
 End Class

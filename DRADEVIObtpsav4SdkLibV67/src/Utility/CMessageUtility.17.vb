@@ -253,7 +253,8 @@ Partial Public Class CMessageUtility
             End With
 
             ret = CXmlSerializeUtility.GetSerializedXml(wObj, GetType(DataObjectV67.Device.UserAuth.Parameter.CTrackSetting), MessageNamespace)
-            Return ret
+            ' The message's element is Track, the name V6.7's CTrackSetting does not give itself.
+            Return "<Track" & ret.Substring("<CTrackSetting".Length, ret.Length - "<CTrackSetting".Length - "</CTrackSetting>".Length) & "</Track>"
         Catch ex As Exception
             Return ""
         Finally
