@@ -270,6 +270,31 @@ Public Class Plugin170Tests
         Assert.Equal({"Sales", "Support", "Accounts"}, view.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).Where(Function(a) a.IsEntry).Select(Function(a) a.Name))
     End Sub
 
+    <Fact>
+    Public Sub AuthSettingsOfABackupFileAreRestoredToTheDeviceThroughTheWizard()
+        Dim plugin As CPelmeDor = NewPlugin()
+        Dim view As FDeviceView = Open(plugin)
+        Dim backup As String = Path.Combine(m_Folder, "backup.bin")
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, backup, CryptoKey))
+
+        ' File > Restore auth settings on the users page: the file, its key, then the wizard's confirm and result pages.
+        ' The restore turns the device's auth off, deletes its users and tracks, then writes those of the file.
+        ShowFunction(view, CPelmeDorTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Dim results As New List(Of String)
+        Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_6"),
+                                                 Sub(dialog)
+                                                     TypeFileName(dialog, backup)
+                                                     If dialog.Name = "FInputCryptoKey" Then Find(Of TextBox)(dialog, "txtPassword").Text = CryptoKey
+                                                     results.AddRange(dialog.Controls.Find("lblResult_No", True).Select(Function(c) c.Text))
+                                                 End Sub)
+        Assert.Equal({"FInputCryptoKey", "AuthRestoreWizard", "AuthRestoreWizard"}, asked.Skip(asked.IndexOf("FInputCryptoKey")))
+        Assert.NotEqual(Library.CResource.GetResource("Message_WriteError", "", ""), Assert.Single(results))
+
+        Dim restored As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"alice", "bob"}, restored.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Where(Function(u) u.AuthUserSetting.UserType = "User").Select(Function(u) u.AuthUserSetting.UserName))
+        Assert.Equal({"Office", "Lab"}, restored.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Where(Function(t) t.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(t) t.TrackSetting.TrackName))
+    End Sub
+
     ''' <summary>
     ''' Runs the change-auth-mode wizard from the auth root's menu item, choosing the mode on its
     ''' first page; a message on the way (a refusal) is answered, then the wizard is cancelled.

@@ -344,7 +344,8 @@ Namespace Utility
                             tmp, GetType(DataObjectV62.Device.UserAuth.Parameter.CTrackSetting), _
                             MessageNamespace)
 
-                Return message
+                ' The message's element is Track, the name V6.2's CTrackSetting does not give itself.
+                Return "<Track" & message.Substring("<CTrackSetting".Length, message.Length - "<CTrackSetting".Length - "</CTrackSetting>".Length) & "</Track>"
 
             Catch excpt As Exception
                 ' Failure, for example a Nothing FunctionLimit or limit object, gives "".

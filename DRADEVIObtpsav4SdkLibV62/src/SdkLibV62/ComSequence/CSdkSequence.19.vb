@@ -325,10 +325,10 @@ Namespace SdkLibV62.ComSequence
         ''' <returns></returns>
         ''' <remarks></remarks>
         Protected Function isUserAuthOn(ByVal target As CAuthSetting) As Boolean
-            ' Only AdminAuth and UserBox count as user authentication. Every other mode returns
+            ' Only UserAuth and UserAuthAndTrack count as user authentication. Every other mode returns
             ' False.
-            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.None Then Return True
             If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuth Then Return True
+            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then Return True
             Return False
         End Function
 
@@ -339,11 +339,11 @@ Namespace SdkLibV62.ComSequence
         ''' <returns></returns>
         ''' <remarks></remarks>
         Protected Function isTrackManagementOn(ByVal target As CAuthSetting) As Boolean
-            ' UserBox appears here as well as in isUserAuthOn, so that mode counts as both user
+            ' UserAuthAndTrack appears here as well as in isUserAuthOn, so that mode counts as both user
             ' authentication and track management.
             If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then Return True
             If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackAccount Then Return True
-            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuth Then Return True
+            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then Return True
             Return False
         End Function
 
