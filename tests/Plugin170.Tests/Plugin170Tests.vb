@@ -271,6 +271,18 @@ Public Class Plugin170Tests
     End Sub
 
     <Fact>
+    Public Sub AddressBookExportedFromTheWindowsMenuIsAFileThatReadsBackWithThePluginsKey()
+        Dim view As FDeviceView = Open(NewPlugin())
+        ShowFunction(view, CPelmeDorTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Dim exported As String = Path.Combine(m_Folder, "export.bin")
+        Answering(Sub() ClickMenu(view, "MenuItem_0_4_0"), Sub(dialog) TypeFileName(dialog, exported))
+
+        Dim device As DRADEVIO.bt.psa.v4.DataObjectV62.CDevice = MainControl.CLocalFileConctol.ImportLocalFile(exported, CryptoKey)
+        Assert.Equal({"Sales", "Support", "Accounts"}, Registered(device.DeviceDataB02.Address.AbbrCollection))
+        Assert.Null(MainControl.CLocalFileConctol.ImportLocalFile(exported, "wrong"))
+    End Sub
+
+    <Fact>
     Public Sub AuthSettingsOfABackupFileAreRestoredToTheDeviceThroughTheWizard()
         Dim plugin As CPelmeDor = NewPlugin()
         Dim view As FDeviceView = Open(plugin)
