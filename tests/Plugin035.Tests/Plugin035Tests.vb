@@ -166,9 +166,16 @@ Public Class Plugin035Tests
     <Fact>
     Public Sub ChangedEntryWrittenIsOnTheDeviceWhenOpenedAgain()
         Dim view As FDeviceView = Open(NewPlugin())
-        Dim entry As CAbbr = view.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).First(Function(a) a.Name = "Support")
-        entry.Name = "Service desk"
-        entry.EditFlag = CEnumDefine.EEditFlag.Modified
+        ' A speed dial renamed in its editor, opened from the speed-dial page on the entry's row.
+        Dim abbrView As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Dim index As Integer = view.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).ToList().FindIndex(Function(a) a.Name = "Support")
+        Dim dials As ListView = Find(Of ListView)(abbrView, "lstDial")
+        dials.SelectedItems.Clear()
+        dials.Items.Cast(Of ListViewItem).Single(Function(i) CInt(i.Tag) = index).Selected = True
+        Assert.Contains("FSingleEdit", Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(),
+                                                 Sub(f)
+                                                     If f.Name = "FSingleEdit" Then Find(Of TextBox)(f, "txtName").Text = "Service desk"
+                                                 End Sub))
         ' A loaded user renamed in the users page as a user does it (the page selects the first row; a
         ' click on a row sets the buttons).
         Dim userView As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")

@@ -14,6 +14,19 @@ Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.CommonUtility
 Namespace GUI
 Partial Public Class CParameterInfo
 
+#Region "Speed-dial list columns"
+    ''' <summary>The item numbers of the speed-dial list's columns (Utility.CAbbr.CreateListColumns).</summary>
+    Public Enum eColumnItemNo
+        STATUS
+        ABBR_NO
+        DESTINATION_NAME
+        SEND_MODE
+        SEND_ADRESS
+        WELL_USE
+        SEARCH_KEY
+    End Enum
+#End Region
+
 #Region "アバウト種別"
     Public Enum AbbrType
         SpeedDial

@@ -29,6 +29,7 @@ Namespace GUI.Main
         Friend WithEvents mnuEditRemove As New ToolStripMenuItem
         Friend WithEvents mnuEditCopy As New ToolStripMenuItem
         Friend WithEvents mnuEditPaste As New ToolStripMenuItem
+        Friend WithEvents mnuEditSearch As New ToolStripMenuItem
         Friend WithEvents mnuListColumnSetting As New ToolStripMenuItem
 
         Friend pnlLeft As New Panel With {.Name = "pnlLeft", .Dock = DockStyle.Left, .Width = 220}
@@ -46,6 +47,7 @@ Namespace GUI.Main
         Private m_ParameterInfo As CParameterInfo
         Private m_Views() As AbstractMfpView
         Private m_ClipBoardDeviceManagementInfo As CDeviceManagementInfo
+        Private m_ClipBoardAbbr As New DataObjectV71.Device.Address.CAbbrCollection
         Private m_ClipBoardUser As New DataObjectV71.Device.UserAuth.CUserInfoCollection
         Private m_ClipBoardTrack As New DataObjectV71.Device.UserAuth.CTrackInfoCollection
 
@@ -80,6 +82,7 @@ Namespace GUI.Main
             mnuEdit.DropDownItems.Add(New ToolStripSeparator)
             AddMenu(mnuEdit, mnuEditCopy, "GUI.Main.FDeviceView.MenuItem_1_4")                        ' Copy
             AddMenu(mnuEdit, mnuEditPaste, "GUI.Main.FDeviceView.MenuItem_1_5")                       ' Paste
+            AddMenu(mnuEdit, mnuEditSearch, "GUI.Main.FDeviceView.MenuItem_1_7")                      ' Search
             mnuEdit.DropDownItems.Add(New ToolStripSeparator)
             AddMenu(mnuEdit, mnuListColumnSetting, "GUI.Main.FDeviceView.MenuItem_1_9")               ' List columns
             ' Each edit item presses the button of the selected page that does the same.
@@ -88,6 +91,7 @@ Namespace GUI.Main
             mnuEditRemove.Tag = "btnDelete_Acs"
             mnuEditCopy.Tag = "btnCopy_Acs"
             mnuEditPaste.Tag = "btnPaste_Acs"
+            mnuEditSearch.Tag = "btnFind_AcsD"
             mnuListColumnSetting.Tag = "btnListColumnSetting_AcsD"
 
             lblSelectFunction_Acs.Text = CResource.GetResource("GUI.Main.FDeviceView.pnlMain.pnlLeft.lblSelectFunction_Acs", "", "") ' Select a function
@@ -181,7 +185,7 @@ Namespace GUI.Main
 
         Private Shared Function HasView(ByVal nodeType As NodeType) As Boolean
             Select Case nodeType
-                Case NodeType.DeviceSystemType, NodeType.DeviceCounterType, NodeType.BoxList, NodeType.AuthUserType, NodeType.AuthAccountType
+                Case NodeType.DeviceSystemType, NodeType.DeviceCounterType, NodeType.BoxList, NodeType.AddressSpeedDialType, NodeType.AuthUserType, NodeType.AuthAccountType
                     Return True
             End Select
             Return False
@@ -197,6 +201,8 @@ Namespace GUI.Main
                     Return New MdiChild.DeviceInfo.MfpCounterInfo(info, device, m_ParameterInfo)
                 Case NodeType.BoxList
                     Return New MdiChild.BoxInfo.MfpBoxList(info, device, m_ParameterInfo)
+                Case NodeType.AddressSpeedDialType
+                    Return New MdiChild.AddressSetting.MfpAbbrSetting(info, device, m_ParameterInfo)
                 Case NodeType.AuthUserType
                     Return New MdiChild.AuthSetting.MfpUserSetting(info, device, m_ParameterInfo)
                 Case NodeType.AuthAccountType
@@ -368,7 +374,7 @@ Namespace GUI.Main
             LoadDevice()
         End Sub
 
-        Private Sub EditMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditAdd.Click, mnuEditModify.Click, mnuEditRemove.Click, mnuEditCopy.Click, mnuEditPaste.Click, mnuListColumnSetting.Click
+        Private Sub EditMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditAdd.Click, mnuEditModify.Click, mnuEditRemove.Click, mnuEditCopy.Click, mnuEditPaste.Click, mnuEditSearch.Click, mnuListColumnSetting.Click
             If tvwFunction.SelectedNode Is Nothing Then Return
             Dim view As AbstractMfpView = m_Views(Array.IndexOf(m_ParameterInfo.FunctionValueArray, tvwFunction.SelectedNode.Tag))
             If view Is Nothing Then Return
@@ -394,6 +400,26 @@ Namespace GUI.Main
                 Return m_ClipBoardDeviceManagementInfo
             End Get
         End Property
+
+        ''' <summary>The model of the device whose entries the clipboard holds.</summary>
+        Public Function ClipBoardDeviceType() As String
+            Return If(m_ClipBoardDeviceManagementInfo Is Nothing, "", m_ClipBoardDeviceManagementInfo.ModelName)
+        End Function
+
+        Public Sub ClipBoardCopyAbbr(ByVal abbrs As DataObjectV71.Device.Address.CAbbrCollection)
+            m_ClipBoardAbbr = abbrs
+            m_ClipBoardDeviceManagementInfo = Me.TargetDeviceManagementInfo
+        End Sub
+
+        Public ReadOnly Property ClipBoardPasteAbbr() As DataObjectV71.Device.Address.CAbbrCollection
+            Get
+                Return m_ClipBoardAbbr
+            End Get
+        End Property
+
+        Public Function ClipBoardCountAbbr() As Integer
+            Return m_ClipBoardAbbr.Count
+        End Function
 
         Public Sub ClipBoardCopyUser(ByVal users As DataObjectV71.Device.UserAuth.CUserInfoCollection)
             m_ClipBoardUser = users

@@ -388,10 +388,10 @@ Public Class MfpAbbrSetting
                 objAbbr.EditFlag = enmEditInfo
             Else
                 Select Case enmEditInfo
-                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Already
-                        objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
-                        objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add
+                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                        objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                        objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                 End Select
             End If
             DispListViewItem(lstDial.SelectedItems(i))
@@ -426,10 +426,10 @@ Public Class MfpAbbrSetting
                 objAbbr.EditFlag = enmEditInfo
             Else
                 Select Case enmEditInfo
-                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Already
-                        objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
-                        objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add
+                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                        objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                        objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                 End Select
             End If
             DispListViewItem(lstDial.SelectedItems(i))
@@ -501,10 +501,10 @@ Public Class MfpAbbrSetting
                             .EditAbbr.EditFlag = enmEditInfo
                         Else
                             Select Case enmEditInfo
-                                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Already
-                                    .EditAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modify
-                                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
-                                    .EditAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add
+                                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                                    .EditAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
+                                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                                    .EditAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                             End Select
                         End If
                         ' The setter replaces the slot object, so references taken from GetAbbr
@@ -903,12 +903,12 @@ Public Class MfpAbbrSetting
                 ' is sent. An entry only added here (Add) goes back to None, as do Illegal and
                 ' Unknown. None and Delete are left as they are.
                 Select Case tmpabbr.EditFlag
-                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Already
-                        tmpabbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add
-                        tmpabbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
-                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Illegal, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Unknown
-                        tmpabbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
+                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                        tmpabbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
+                        tmpabbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnError, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                        tmpabbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
 
                 '削除の場合、次の空きに移動しないよう、空き状態にする
@@ -1025,7 +1025,7 @@ Public Class MfpAbbrSetting
                 strAbbrNo = .Item(intRowIndex).AbbrNo
                 .Item(intRowIndex) = dtPasteEnableData.Item(intAdditionIndex).Copy()
                 With .Item(intRowIndex)
-                    .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add
+                    .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                     .AbbrNo = strAbbrNo
                     .SendConfiguration.AddressInfo.SmimeSetting.AddressNo = strAbbrNo
 
@@ -1076,7 +1076,7 @@ Public Class MfpAbbrSetting
                 ' An entry that fails validation is still pasted but flagged Illegal. strErrStatus
                 ' is shared across the loop.
                 If Not Utility.CAbbr.Validator(.Item(intRowIndex), strErrStatus, "", strValueDate, Me.m_ParameterInfo.IsSupportPrefixSuffix(Me.m_DeviceInfo)) Then
-                    .Item(intRowIndex).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Illegal
+                    .Item(intRowIndex).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnError
                 End If
             End With
 
@@ -1106,7 +1106,7 @@ Public Class MfpAbbrSetting
         Dim objAbbr As DataObjectV71.Device.Address.CAbbr
         For intCount = intFirstListIndex To lstDial.Items.Count - 1
             objAbbr = Me.GetAbbr(GetObjectIndex(lstDial.Items(intCount)))
-            If objAbbr.IsExist = False And Not objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete Then
+            If objAbbr.IsExist = False And Not objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                 SearchPasteItemByList = intCount
                 Exit For
             End If
@@ -1316,16 +1316,16 @@ Public Class MfpAbbrSetting
                 ' The old slot is cleared by state. An entry known to the device (any flag but
                 ' Add) is marked Delete so the removal is sent. An entry only added here is reset
                 ' to an empty slot.
-                If Me.GetAbbr(intDataIndex).EditFlag <> DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add Then
-                    Me.GetAbbr(intDataIndex).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete
-                ElseIf Me.GetAbbr(intDataIndex).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add Then
+                If Me.GetAbbr(intDataIndex).EditFlag <> DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended Then
+                    Me.GetAbbr(intDataIndex).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                ElseIf Me.GetAbbr(intDataIndex).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     Me.GetAbbr(intDataIndex).SetDefault(False)
                 End If
 
                 '设定1 --add
                 Me.GetAbbr(CInt(ney) - 1) = objAbbr.Copy
                 Me.GetAbbr(CInt(ney) - 1).AbbrNo = ney
-                Me.GetAbbr(CInt(ney) - 1).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add
+                Me.GetAbbr(CInt(ney) - 1).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                 Me.GetAbbr(CInt(ney) - 1).OldAbbrNo = old
 
                 ' Links are renamed from objAbbr.AbbrNo, the number before the move. This must
@@ -1447,7 +1447,7 @@ Public Class MfpAbbrSetting
                     Next
                     If bolChange Then
                         ' 更新情報を設定
-                        .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modify
+                        .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' Program keys that send to a changed group are flagged Modify as well,
                         ' though their own data stays the same.
                         If Utility.CProgramKey.IsFoundLinkGroupAbbrData(Me.m_DeviceInfo.DeviceData.Address.ProgramKeyCollection, .GroupAbbrNo) Then
@@ -1482,7 +1482,7 @@ Public Class MfpAbbrSetting
 
                     If boolChange Then
                         ' 更新情報を設定
-                        .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modify
+                        .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
                 End If
             End With
@@ -1507,7 +1507,7 @@ Public Class MfpAbbrSetting
 
                     If boolChange Then
                         ' 更新情報を設定
-                        .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modify
+                        .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
                 End If
             End With
@@ -1569,7 +1569,7 @@ Public Class MfpAbbrSetting
             For i As Integer = intFirstSelectIndex To .AbbrCollection.Count - 1
                 ' Any flag other than Modify, Add, Delete or Already counts as an empty slot here.
                 Select Case .AbbrCollection.Item(i).EditFlag
-                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Already
+                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                     Case Else
                         intEmptyCount += 1
                 End Select

@@ -1,4 +1,8 @@
+#If DENEBRENNEVOPH10PLUGIN Then
+Namespace GUI.Common
+#Else
 Namespace GUI.MdiChild.AddressSetting
+#End If
     ''' <summary>
     ''' The send-mode filter of an address list: one checked item per send mode of the list, and
     ''' whether entries of a send mode are shown.

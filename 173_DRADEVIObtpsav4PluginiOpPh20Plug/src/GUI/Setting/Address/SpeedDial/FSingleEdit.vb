@@ -1,5 +1,9 @@
 ' Plug-in 174 compiles this file too, with IT5PH33PLUGIN defined: its device data are V6.7's (MfpData).
-#If IT5PH33PLUGIN Then
+' Plug-in 035 compiles it with DENEBRENNEVOPH10PLUGIN defined: V7.1's data, and the original entry beside the edit.
+#If DENEBRENNEVOPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
+#ElseIf IT5PH33PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
 #Else
@@ -32,6 +36,14 @@ Namespace GUI.Setting.Address.SpeedDial
             Me.CancelButton = btnCancel_Acs
             CFormUtility.SetControlStyle(Me, ToolTip1)
         End Sub
+
+#If DENEBRENNEVOPH10PLUGIN Then
+        Public Property OriginalAbbr() As MfpData.Device.Address.CAbbr
+
+        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As MfpData.CDevice, ByVal _IsVLANCall As Boolean)
+            Me.New(_ParameterInfo, _DeviceInfo)
+        End Sub
+#End If
 
         Public Property EditAbbr() As MfpData.Device.Address.CAbbr
             Get
