@@ -264,6 +264,23 @@ Public Class CUtil
 
 
     ''' <summary>
+    ''' The text all items give alike (Nothing counts as ""), "" where they differ or there are
+    ''' none: what an editor of several entries shows for one field.
+    ''' </summary>
+    Public Shared Function CommonValue(ByVal items As IEnumerable, ByVal textOf As Func(Of Object, String)) As String
+        Dim found As String = Nothing
+        For Each item As Object In items
+            Dim text As String = If(textOf(item), "")
+            If found Is Nothing Then
+                found = text
+            ElseIf found <> text Then
+                Return ""
+            End If
+        Next
+        Return If(found, "")
+    End Function
+
+    ''' <summary>
     ''' Each byte becomes two uppercase hex digits, e.g. {&amp;H0A, &amp;HFF} gives "0AFF".
     ''' </summary>
     Public Shared Function ConvByteArrayToHexString(ByVal arr() As Byte) As String

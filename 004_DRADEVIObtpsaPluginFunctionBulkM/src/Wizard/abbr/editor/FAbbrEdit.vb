@@ -114,16 +114,7 @@ Namespace Wizard.abbr.editor
 
         ''' <summary>The value all entries hold alike, "" where they differ.</summary>
         Private Function commonValue(ByVal valueOf As Func(Of CAbbr, String)) As String
-            Dim found As String = Nothing
-            For Each abbr As CAbbr In EditAbbrList
-                Dim value As String = If(valueOf(abbr), "")
-                If found Is Nothing Then
-                    found = value
-                ElseIf found <> value Then
-                    Return ""
-                End If
-            Next
-            Return If(found, "")
+            Return common.CUtil.CommonValue(EditAbbrList, Function(abbr) valueOf(DirectCast(abbr, CAbbr)))
         End Function
 
         Private Shared Function getValue(ByVal target As Object, ByVal path As String) As Object

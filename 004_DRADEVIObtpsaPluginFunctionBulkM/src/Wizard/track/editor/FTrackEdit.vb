@@ -77,16 +77,7 @@ Namespace Wizard.track.editor
         End Sub
 
         Private Function commonValue(ByVal valueOf As Func(Of CTrackInfo, String)) As String
-            Dim found As String = Nothing
-            For Each track As CTrackInfo In EditTrackList
-                Dim value As String = If(valueOf(track), "")
-                If found Is Nothing Then
-                    found = value
-                ElseIf found <> value Then
-                    Return ""
-                End If
-            Next
-            Return If(found, "")
+            Return common.CUtil.CommonValue(EditTrackList, Function(track) valueOf(DirectCast(track, CTrackInfo)))
         End Function
 
         Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click

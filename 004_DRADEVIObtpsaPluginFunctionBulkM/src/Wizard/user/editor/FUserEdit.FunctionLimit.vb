@@ -115,16 +115,7 @@ Partial Public Class FUserEdit
 
     ''' <summary>The one value a set of users' values comes to, "" where they differ.</summary>
     Private Shared Function commonValue(ByVal values As ICollection) As String
-        Dim found As String = Nothing
-        For Each value As Object In values
-            Dim text As String = If(value Is Nothing, "", value.ToString)
-            If found Is Nothing Then
-                found = text
-            ElseIf Not found.Equals(text) Then
-                Return ""
-            End If
-        Next
-        Return If(found, "")
+        Return Wizard.common.CUtil.CommonValue(values, Function(value) If(value Is Nothing, "", value.ToString))
     End Function
 
     ''' <summary>Shows one grid row: the value to write and the current one.</summary>
