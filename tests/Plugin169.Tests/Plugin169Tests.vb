@@ -289,4 +289,118 @@ Public Class Plugin169Tests
         Assert.Equal("carol@example.com", carol.AuthUserSetting.Address)
     End Sub
 
+    ''' <summary>The LDAP test server as .ci/setup-ldap.sh wrote it to build/ldap.settings (or PSA_LDAP_SETTINGS).</summary>
+    Private Shared Function LdapSettings() As Dictionary(Of String, String)
+        Dim file As String = Environment.GetEnvironmentVariable("PSA_LDAP_SETTINGS")
+        If String.IsNullOrEmpty(file) Then
+            Dim folder As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+            Do Until folder Is Nothing OrElse IO.File.Exists(Path.Combine(folder.FullName, "ldap.settings"))
+                folder = folder.Parent
+            Loop
+            Assert.True(folder IsNot Nothing, "no ldap.settings: run .ci/setup-ldap.sh")
+            file = Path.Combine(folder.FullName, "ldap.settings")
+        End If
+        Return IO.File.ReadAllLines(file).Select(Function(l) l.Split({"="c}, 2)).Where(Function(kv) kv.Length = 2).ToDictionary(Function(kv) kv(0), Function(kv) kv(1))
+    End Function
+
+    ''' <summary>Takes the directory a test registered out of the user's LDAP server list (the registry key 169 names).</summary>
+    Private Shared Sub RemoveLdapDirectory(ByVal directory As String)
+        Dim servers As New DRADEVIO.bt.psa.v2.Library.LDAPSearchLib.CProviderDataController(DRADEVIO.bt.psa.v2.Library.LDAPSearchLib.Constant.Fixed.ERegistryHKEYPlace.CURRENT_USER, "SOFTWARE\DRADEVIO\PSDAV4\CORE")
+        For i As Integer = servers.ProviderDataCollection.Count - 1 To 0 Step -1
+            If servers.ProviderDataCollection.Item(i).DirName = directory Then servers.ProviderInfoDelete(i)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Users imported from the LDAP test server (.ci/setup-ldap.sh) from the user page's menu, as a user
+    ''' does it: the wizard's password page as it opens, the directory registered through its server
+    ''' list, searched with no filter, and every entry found imported.
+    ''' </summary>
+    <Fact>
+    Public Sub UsersImportedFromLdapInTheWindow()
+        Dim plugin As CGsMiOpPh10Plugin = NewPlugin()
+        plugin.TargetDeviceManagementInfo.LoadConfigList.ItemByFunction(PluginDefine.CEnumDefine.EFunction.Authentication).DoLoad = True
+        Dim view As FDeviceView = Open(plugin)
+        ShowFunction(view, CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Dim ldap As Dictionary(Of String, String) = LdapSettings()
+        Dim directory As String = "Plugin169Tests " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim seen As New List(Of String)
+        Dim ticks As New Dictionary(Of Form, Integer)
+        Dim searched As Boolean = False
+        Dim click As Action(Of Form, String) = Sub(f, name) f.BeginInvoke(New Action(AddressOf Find(Of Button)(f, name).PerformClick))
+        Dim activate As Action(Of Form) = Sub(f) GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim page As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
+                                   If page Is Nothing OrElse Not page.Enabled Then Return
+                                   ' A page is answered the first time it is seen; one still there later is cancelled.
+                                   Dim before As Integer = 0
+                                   ticks.TryGetValue(page, before)
+                                   ticks(page) = before + 1
+                                   If before = 0 Then seen.Add(page.Name)
+                                   Select Case page.Name
+                                       Case "FUserPasswordTrackSetting"
+                                           If before = 0 Then activate(page)
+                                           click(page, If(before = 0, "btnNext_Acs", "btnCancel"))
+                                       Case "FSearchAbbrUser"
+                                           Dim directories As ComboBox = Find(Of ComboBox)(page, "cmbDirectories")
+                                           If before = 0 Then activate(page)
+                                           Dim index As Integer = directories.Items.Cast(Of Object).ToList().FindIndex(Function(d) d.ToString() = directory)
+                                           If index < 0 Then
+                                               click(page, If(before = 0, "btnSetting_AcsD", "btnCancel"))
+                                           ElseIf Find(Of Button)(page, "btnNext_Acs").Enabled Then
+                                               click(page, "btnNext_Acs")
+                                           ElseIf Not searched Then
+                                               searched = True
+                                               directories.SelectedIndex = index
+                                               click(page, "btnSearch_Acs")
+                                           Else
+                                               click(page, "btnCancel")
+                                           End If
+                                       Case "FServerList"
+                                           Dim listed As Boolean = Find(Of ListView)(page, "lstDirectory").Items.Cast(Of ListViewItem).Any(Function(i) i.Text = directory)
+                                           click(page, If(listed OrElse before > 0, "btnOK_Acs", "btnNew_AcsD"))
+                                       Case "FServerSetting"
+                                           If before = 0 Then
+                                               Find(Of TextBox)(page, "txtDirName").Text = directory
+                                               Find(Of TextBox)(page, "txtServerName").Text = ldap("host")
+                                               Find(Of TextBox)(page, "txtPortNo").Text = ldap("port")
+                                               Find(Of TextBox)(page, "txtSearchRoot").Text = "dc=psa,dc=test"
+                                               click(page, "btnOK")
+                                           Else
+                                               click(page, "btnCancel")
+                                           End If
+                                       Case "FLDAPImportSelectRecord"
+                                           If before = 0 Then
+                                               activate(page)
+                                               For Each item As ListViewItem In Find(Of ListView)(page, "lstData").Items
+                                                   item.Selected = True
+                                               Next
+                                               Find(Of Button)(page, "btnSelect_Acs").PerformClick()
+                                               click(page, "btnImport_Acs")
+                                           Else
+                                               click(page, "btnCancel")
+                                           End If
+                                       Case Else
+                                           ' A message box or the template list: its default button.
+                                           If page.AcceptButton IsNot Nothing Then page.BeginInvoke(New Action(AddressOf page.AcceptButton.PerformClick))
+                                   End Select
+                               End Sub
+        timer.Start()
+        Try
+            ClickMenu(view, "MenuItem_0_3_2")
+        Finally
+            timer.Dispose()
+            RemoveLdapDirectory(directory)
+        End Try
+
+        Assert.Contains("FLDAPImportSelectRecord", seen)
+        Dim users As IEnumerable(Of CUserInfo) = view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo)
+        Dim found As String() = {"Albert Sato", "Alice Tanaka", "Bob Suzuki"}
+        Assert.Equal(found, users.Where(Function(u) u.EditFlag = CEnumDefine.EEditFlag.Appended).Select(Function(u) u.AuthUserSetting.UserName).OrderBy(Function(n) n))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"alice", "bob"}.Concat(found), reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName).Where(Function(n) n <> ""))
+    End Sub
+
 End Class
