@@ -257,6 +257,31 @@ Public Class Plugin176Tests
         Assert.Contains("alice", reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Where(Function(u) u.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(u) u.AuthUserSetting.UserName))
     End Sub
 
+    <Fact>
+    Public Sub ChangeAuthModeWizardWritesTheNewMode()
+        ' The program's auth templates, as its first start copies them beside the data folder (Systemdata\Template\Template.xml).
+        Dim plugin As CIT5Ph42Plugin = NewPlugin()
+        plugin.DataFolderPath = Path.Combine(m_Folder, "Data") & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(plugin.DataFolderPath)
+        Directory.CreateDirectory(Path.Combine(m_Folder, "Template"))
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Template.xml"), Path.Combine(m_Folder, "Template", "Template.xml"))
+        Dim view As FDeviceView = Open(plugin)
+        Assert.Equal(CAuthSetting.EAuthModeSimple_MideVan.UserAuth, view.TargetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
+
+        ' File > Change auth mode: the mode page, where user authentication with account tracks is chosen, then the write-start page.
+        Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_7"),
+                                                 Sub(dialog)
+                                                     For Each list As ListView In dialog.Controls.Find("lstAuthTemplate", True)
+                                                         Assert.Single(list.Items.Cast(Of ListViewItem), Function(i) CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack.Equals(i.Tag)).Selected = True
+                                                     Next
+                                                 End Sub)
+        Assert.Equal({"FWizardMain", "FWizardMain"}, asked)
+        Assert.Equal(CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, view.TargetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal(CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, reopened.TargetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
+    End Sub
+
     ''' <summary>Clicks a menu item of the window (its name is the tail of its text's resource key).</summary>
     Private Shared Sub ClickMenu(ByVal view As FDeviceView, ByVal name As String)
         Dim items As Func(Of ToolStripItemCollection, IEnumerable(Of ToolStripMenuItem)) = Nothing

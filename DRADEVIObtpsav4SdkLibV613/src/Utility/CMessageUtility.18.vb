@@ -238,7 +238,8 @@ Namespace Utility
           .EnableFaxSend = .EnableFaxSend2
         End With
         Dim msg As String = CXmlSerializeUtility.GetSerializedXml(work, GetType(DataObjectV613.Device.UserAuth.Parameter.CTrackSetting), MessageNamespace)
-        Return msg
+        ' The message's element is Track, the name V6.1.3's CTrackSetting does not give itself.
+        Return "<Track" & msg.Substring("<CTrackSetting".Length, msg.Length - "<CTrackSetting".Length - "</CTrackSetting>".Length) & "</Track>"
       Catch ex As Exception
         Return ""
       Finally

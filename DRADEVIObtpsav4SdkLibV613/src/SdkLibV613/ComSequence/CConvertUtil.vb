@@ -50,7 +50,7 @@ Namespace SdkLibV613.ComSequence
 
 
         ''' <summary>
-        ''' Builds a new collection with one entry per source entry, in the same order; Nothing in
+        ''' Builds a new collection with one entry per source entry the backup names, in the same order; Nothing in
         ''' gives Nothing out.
         ''' </summary>
         Private Shared Function convertAccessPermessionList(ByVal sourceList As v2.Plugin.InterfaceDefine.DeviceManagement.CAccessPermissionCollection) As CAccessPermissionCollection
@@ -58,10 +58,11 @@ Namespace SdkLibV613.ComSequence
             Dim targetList As New CAccessPermissionCollection
             Dim m_AccessPermission As CAccessPermission
             For iLoop As Integer = 0 To sourceList.Count - 1
+                ' The program passes a permission for every function; BackupV613 names fewer, and the others have no place here.
+                If Not System.Enum.IsDefined(GetType(BackupV613.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList(iLoop).FunctionKind.ToString) Then Continue For
                 m_AccessPermission = New CAccessPermission
                 ' Maps the enum by member name, not by number. ToString gives the plugin name and
-                ' Parse looks up that name in the backup EFunction. A name the backup enum lacks
-                ' makes Enum.Parse throw ArgumentException.
+                ' Parse looks up that name in the backup EFunction.
                 m_AccessPermission.FunctionKind = DirectCast(System.Enum.Parse(GetType(BackupV613.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList(iLoop).FunctionKind.ToString), BackupV613.MfpData.DeviceManagement.CEnumDefine.EFunction)
                 m_AccessPermission.HavePermission = sourceList(iLoop).HavePermission
                 targetList.Add(m_AccessPermission)
@@ -70,7 +71,7 @@ Namespace SdkLibV613.ComSequence
         End Function
 
         ''' <summary>
-        ''' Same contract as the access permission conversion: same order, one entry each, Nothing
+        ''' Same contract as the access permission conversion: same order, one entry each named, Nothing
         ''' for Nothing.
         ''' </summary>
         Private Shared Function convertLoadConfigList(ByVal sourceList As v2.Plugin.InterfaceDefine.DeviceManagement.CLoadConfigCollection) As CLoadConfigCollection
@@ -78,6 +79,7 @@ Namespace SdkLibV613.ComSequence
             Dim targetList As New CLoadConfigCollection
             Dim m_LoadConfig As CLoadConfig
             For iLoop As Integer = 0 To sourceList.Count - 1
+                If Not System.Enum.IsDefined(GetType(BackupV613.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList.Item(iLoop).FunctionKind.ToString) Then Continue For
                 m_LoadConfig = New CLoadConfig
                 m_LoadConfig.FunctionKind = DirectCast(System.Enum.Parse(GetType(BackupV613.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList.Item(iLoop).FunctionKind.ToString), BackupV613.MfpData.DeviceManagement.CEnumDefine.EFunction)
                 m_LoadConfig.CanOperate = sourceList.Item(iLoop).CanOperate

@@ -1,4 +1,4 @@
-' Plug-ins 171, 174 and 035 compile this file too, with ICARUSPH10PLUGIN, IT5PH33PLUGIN or DENEBRENNEVOPH10PLUGIN defined: their SdkLibs are V6.5, V6.7 and V7.1.
+' Plug-ins 171, 174, 035 and 176 compile this file too, with ICARUSPH10PLUGIN, IT5PH33PLUGIN, DENEBRENNEVOPH10PLUGIN or IT5PH42PLUGIN defined: their SdkLibs are V6.5, V6.7, V7.1 and V6.1.3.
 #If ICARUSPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
 Imports DRADEVIO.bt.psa.v4.SdkLibV65.ComSequence
@@ -7,6 +7,10 @@ Imports SdkLib = DRADEVIO.bt.psa.v4.SdkLibV65
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
 Imports DRADEVIO.bt.psa.v4.SdkLibV67.ComSequence
 Imports SdkLib = DRADEVIO.bt.psa.v4.SdkLibV67
+#ElseIf IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+Imports DRADEVIO.bt.psa.v4.SdkLibV613.ComSequence
+Imports SdkLib = DRADEVIO.bt.psa.v4.SdkLibV613
 #ElseIf DENEBRENNEVOPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
 Imports DRADEVIO.bt.psa.v4.SdkLibV71.ComSequence

@@ -1,12 +1,18 @@
 Imports System.Text
 Imports System.Windows.Forms
 Imports System.ComponentModel
-Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
-Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Control
 Imports DRADEVIO.bt.psa.v2.Library.GUI.ListViewLibrary
 Imports DRADEVIO.bt.psa.v2.Library
+' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined: its library and device data are V6.1.3's.
+#If IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+Imports FwDataObjectV67 = DRADEVIO.bt.psa.v4.DataObjectV613
+#Else
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Control
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library.ErrorExchange
 Imports FwDataObjectV67 = DRADEVIO.bt.psa.v4.DataObjectV67
+#End If
 
 
 Namespace GUI.Main.ChangeAuthMode

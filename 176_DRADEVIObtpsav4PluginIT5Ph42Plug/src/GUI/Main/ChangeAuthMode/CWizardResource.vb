@@ -18,7 +18,7 @@ Namespace GUI.Main.ChangeAuthMode
 
         Public Shared Function GetAuthModeDisplayExpression(ByVal SimpleAuthenticateMode As CAuthSetting.EAuthModeSimple) As String
 
-            ' Maps a simple mode to its localized display name. Error and any value outside the
+            ' Maps a simple mode to its localized display name. ErrorMode and any value outside the
             ' listed members give an empty string rather than an exception.
             Select Case SimpleAuthenticateMode
                 Case CAuthSetting.EAuthModeSimple.None
@@ -30,7 +30,7 @@ Namespace GUI.Main.ChangeAuthMode
                 Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
 
-                Case CAuthSetting.EAuthModeSimple.UserAuth_Device
+                Case CAuthSetting.EAuthModeSimple.UserAuth
                     Return CResource.GetResource("AuthModeSimple_UserAuth_Device", "", "")
 
                 Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
@@ -39,7 +39,7 @@ Namespace GUI.Main.ChangeAuthMode
                 Case CAuthSetting.EAuthModeSimple.MiddleServer
                     Return CResource.GetResource("AuthModeSimple_MiddleServer", "", "")
 
-                Case CAuthSetting.EAuthModeSimple.Error
+                Case CAuthSetting.EAuthModeSimple.ErrorMode
                     Return ""
 
                 Case Else
@@ -65,7 +65,7 @@ Namespace GUI.Main.ChangeAuthMode
                 Case CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                     Return CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
 
-                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuth_Device
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuth
                     Return CResource.GetResource("AuthModeSimple_UserAuth_Device", "", "")
 
                 Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
@@ -94,8 +94,8 @@ Namespace GUI.Main.ChangeAuthMode
                 Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer
                     Return CResource.GetResource("AuthModeSimple_UserAuthAndTrackAndExtServer", "", "")
 
-                ' As in the simple mapping, Error and unlisted values give an empty string.
-                Case CAuthSetting.EAuthModeSimple_MideVan.Error
+                ' As in the simple mapping, ErrorMode and unlisted values give an empty string.
+                Case CAuthSetting.EAuthModeSimple_MideVan.ErrorMode
                     Return ""
 
                 Case Else

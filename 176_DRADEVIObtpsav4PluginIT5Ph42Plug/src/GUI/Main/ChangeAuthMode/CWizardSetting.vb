@@ -24,7 +24,7 @@ Namespace GUI.Main.ChangeAuthMode
         Private m_CanSetBoxDeleteOpt As Boolean = False
         Private m_logFileName As String
         '--------------2013.12.11 Change for Use VLA Extern Start ----------------
-        Private m_AffterSimpleAuthenticateMode As CAuthSetting.EAuthModeSimple_MideVan = CAuthSetting.EAuthModeSimple_MideVan.Error
+        Private m_AffterSimpleAuthenticateMode As CAuthSetting.EAuthModeSimple_MideVan = CAuthSetting.EAuthModeSimple_MideVan.ErrorMode
         '--------------2013.12.11 Change for Use VLA Extern End -----------------
         Private m_BoxDeleteOption As String
 		Private m_IsVLAN_Detail As Boolean = False ' 2016.02.23 Vienna連携対応
@@ -137,7 +137,7 @@ Namespace GUI.Main.ChangeAuthMode
         '2013.12.11 Change for Use VLA Extern Start 
         Public Property AffterSimpleAuthenticateMode() As CAuthSetting.EAuthModeSimple_MideVan
             Get
-                ' Starts as Error until a page sets it. Error shows as an empty name in
+                ' Starts as ErrorMode until a page sets it. ErrorMode shows as an empty name in
                 ' CWizardResource.
                 Return m_AffterSimpleAuthenticateMode
             End Get

@@ -131,10 +131,10 @@ Namespace GUI.Main.ChangeAuthMode
             Dim UseUserMaxCount As Integer = 0
             Dim UseExtServerAllocationMaxCount As Integer = 0
 
-            ' Fallback caps for the external-server block below. A new mode of oUser uses the
+            ' Fallback caps for the external-server block below. A new mode of UserAuth uses the
             ' small tier: 500/300, or 50/30 when IsUserControlCnt is False. Any other mode uses
             ' 1000/300 or 100/30. They are used only when the device reports no usable count.
-            If m_WizardSetting.AffterSimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oUser Then
+            If m_WizardSetting.AffterSimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth Then
                 If m_WizardSetting.Device.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SupportFunction.AppOption.IsUserControlCnt = True Then
                     UseUserMaxCount = 500
                     UseExtServerAllocationMaxCount = 300
@@ -153,69 +153,69 @@ Namespace GUI.Main.ChangeAuthMode
                 End If
             End If
 
-            ' Template order in AuthTemplateList is fixed: 0 for plain user modes (User,
-            ' ServerUser, ParallelUser, MiddleUser, ParallelExtUser), 1 for public-user modes, 2
-            ' for SSO, 3 for DeviceAdmin, 4 for Device. The list must hold at least five entries
+            ' Template order in AuthTemplateList is fixed: 0 for the modes without tracks (UserAuth,
+            ' Server, UserAuthAndServer, MiddleServer, UserAuthAndExtServer), 1 for those with tracks, 2
+            ' for TrackAccount, 3 for TrackPasswordOnly, 4 for None. The list must hold at least five entries
             ' in that order. AuthType, DefaultAuthType and AssignedAuthUser are set after
             ' ConvertItem, because ConvertItem replaces the whole AuthSetting.
             Select Case m_WizardSetting.AffterSimpleAuthenticateMode
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oUser
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(0)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
 
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oDevicePublicUser
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(1)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AssignedAuthUser = m_WizardSetting.AssignedAuthUser.ToString()
 
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oSSO
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(2)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oDeviceAdmin
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(3)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
 
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oDevice
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(4)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
 
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oServerUser
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(0)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AuthType = "Server"
 
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oServerPublicUser
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(1)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AuthType = "Server"
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AssignedAuthUser = m_WizardSetting.AssignedAuthUser.ToString()
 
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oParallelUser
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(0)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AuthType = "DeviceAndServer"
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.DefaultAuthType = "Server"
 
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oParallelPublicUser
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(1)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AuthType = "DeviceAndServer"
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.DefaultAuthType = "Server"
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AssignedAuthUser = m_WizardSetting.AssignedAuthUser.ToString()
 
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oMiddleUser
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(0)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AuthType = "MiddleServer"
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.DefaultAuthType = "ExtentionServer"
 
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oParallelExtUser ' Zs-Bk作業項目_No10
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer ' Zs-Bk作業項目_No10
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(0)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AuthType = "DeviceAndExtServer"
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.DefaultAuthType = "ExtentionServer"
 
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oParallelPublicExtUser  ' Zs-Bk作業項目_No10
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer  ' Zs-Bk作業項目_No10
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(1)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AuthType = "DeviceAndExtServer"
@@ -241,11 +241,11 @@ Namespace GUI.Main.ChangeAuthMode
             End If
 
 
-            ' Only ServerUser, MiddleUser and ParallelExtUser take the external-server count. It
+            ' Only Server, MiddleServer and UserAuthAndExtServer take the external-server count. It
             ' is first copied from DeviceDataB02, then checked below.
-            If m_WizardSetting.AffterSimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oServerUser OrElse
-               m_WizardSetting.AffterSimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oMiddleUser OrElse
-               m_WizardSetting.AffterSimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oParallelExtUser Then
+            If m_WizardSetting.AffterSimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server OrElse
+               m_WizardSetting.AffterSimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer OrElse
+               m_WizardSetting.AffterSimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer Then
 
                 ' Zs-Bk作業項目_No8 "外部識別管理数"の設定について変更
                 m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.ExtServerAllocation = m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.AuthMode.ExtServerAllocation
@@ -277,12 +277,12 @@ Namespace GUI.Main.ChangeAuthMode
                 ' For example, MaxEntry 1000 and allocation 300 give AssignedAuthUser "700".
                 ' Without a MaxEntry, the fallback tier gives 100 - 30 = 70. This runs after the
                 ' GetMaxCount clamp above, so this value is not clamped again.
-                If (m_WizardSetting.AffterSimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oParallelExtUser) Then
+                If (m_WizardSetting.AffterSimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer) Then
                     ' ユーザIDの管理数が"10"ならば利用者追加を行っているため別途考慮
                     ' Zs-Bk作業項目_No10
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.AssignedAuthUser = (DeviceUserMaxCount - DeviceUserMaxCountEx).ToString()
                     m_WizardSetting.Device.DeviceData.Authentication.AuthSetting.AuthMode.ExtServerAllocation = DeviceUserMaxCountEx.ToString()
-                ElseIf (m_WizardSetting.AffterSimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oServerUser) Then
+                ElseIf (m_WizardSetting.AffterSimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server) Then
                     ' Zs-Bk作業項目_No8
                 End If
 
@@ -328,12 +328,12 @@ Namespace GUI.Main.ChangeAuthMode
             Dim UseExtServerAllocationMaxCount As Integer = 0
 
             ' The cap tier here depends on whether the device's current mode is one of the four
-            ' public-user modes, not on the new mode. Public modes get 500/300 or 50/30, and all
+            ' modes with tracks, not on the new mode. Those get 500/300 or 50/30, and all
             ' others get 1000/300 or 100/30, split by IsUserControlCnt.
-            If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oDevicePublicUser _
-               OrElse m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oParallelPublicUser _
-               OrElse m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oServerPublicUser _
-               OrElse m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oParallelPublicExtUser _
+            If m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack _
+               OrElse m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer _
+               OrElse m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer _
+               OrElse m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer _
             Then
                 If m_WizardSetting.Device.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SupportFunction.AppOption.IsUserControlCnt = True Then
                     UseUserMaxCount = 500
@@ -353,67 +353,67 @@ Namespace GUI.Main.ChangeAuthMode
                 End If
             End If
 
-            ' Same template index mapping as the main data set: 0 user, 1 public user, 2 SSO, 3
-            ' DeviceAdmin, 4 Device. ConvertItem replaces the whole VLAN AuthSetting, so the mode
+            ' Same template index mapping as the main data set: 0 without tracks, 1 with tracks, 2 TrackAccount, 3
+            ' TrackPasswordOnly, 4 None. ConvertItem replaces the whole VLAN AuthSetting, so the mode
             ' fields are set after it.
             Select Case m_WizardSetting.AffterSimpleAuthenticateMode
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oUser
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuth
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(0)
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
 
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oDevicePublicUser
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(1)
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.AssignedAuthUser = m_WizardSetting.AssignedAuthUser.ToString()
 
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oSSO
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(2)
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oDeviceAdmin
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(3)
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
 
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oDevice
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.None
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(4)
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
 
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oServerUser
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(0)
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.AuthType = "Server"
 
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oServerPublicUser
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(1)
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.AuthType = "Server"
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.AssignedAuthUser = m_WizardSetting.AssignedAuthUser.ToString()
 
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oParallelUser
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndServer
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(0)
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.AuthType = "DeviceAndServer"
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.DefaultAuthType = "Server"
 
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oParallelPublicUser
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(1)
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.AuthType = "DeviceAndServer"
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.DefaultAuthType = "Server"
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.AssignedAuthUser = m_WizardSetting.AssignedAuthUser.ToString()
 
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oMiddleUser
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(0)
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.AuthType = "MiddleServer"
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.DefaultAuthType = "ExtentionServer"
 
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oParallelExtUser ' Zs-Bk作業項目_No10
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer ' Zs-Bk作業項目_No10
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(0)
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.AuthType = "DeviceAndExtServer"
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.DefaultAuthType = "ExtentionServer"
 
-                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oParallelPublicExtUser  ' Zs-Bk作業項目_No10
+                Case DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndExtServer  ' Zs-Bk作業項目_No10
                     _AuthTemplate = m_WizardSetting.AuthTemplateList.Item(1)
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting = DataConvertV613.UnityToUnity.V20toV613.UserAuth.CAuthSetting.ConvertItem(_AuthTemplate.Template, Nothing, m_WizardSetting.Device.IsMonoMachine)
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.AuthType = "DeviceAndExtServer"
@@ -437,11 +437,11 @@ Namespace GUI.Main.ChangeAuthMode
             End If
 
 
-            ' External-server count for ServerUser, MiddleUser and ParallelExtUser, taken from the
+            ' External-server count for Server, MiddleServer and UserAuthAndExtServer, taken from the
             ' VLAN side of the current device, with tier fallbacks for a missing or sub-1 value.
-            If m_WizardSetting.AffterSimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oServerUser OrElse
-               m_WizardSetting.AffterSimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oMiddleUser OrElse
-               m_WizardSetting.AffterSimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oParallelExtUser Then
+            If m_WizardSetting.AffterSimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server OrElse
+               m_WizardSetting.AffterSimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.MiddleServer OrElse
+               m_WizardSetting.AffterSimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer Then
 
                 ' Zs-Bk作業項目_No8 "外部識別管理数"の設定について変更
                 m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.ExtServerAllocation = m_WizardSetting.Device.DeviceDataB02VLAN.Authentication.AuthSetting.AuthMode.ExtServerAllocation
@@ -467,12 +467,12 @@ Namespace GUI.Main.ChangeAuthMode
 
                 ' The local share is MaxEntry minus the external allocation. For example, 500 -
                 ' 300 gives "200". It is set after the clamp above and so is not clamped.
-                If (m_WizardSetting.AffterSimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oParallelExtUser) Then
+                If (m_WizardSetting.AffterSimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndExtServer) Then
                     ' ユーザIDの管理数が"10"ならば利用者追加を行っているため別途考慮
                     ' Zs-Bk作業項目_No10
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.AssignedAuthUser = (DeviceUserMaxCount - DeviceUserMaxCountEx).ToString()
                     m_WizardSetting.Device.DeviceDataVLAN.Authentication.AuthSetting.AuthMode.ExtServerAllocation = DeviceUserMaxCountEx.ToString()
-                ElseIf (m_WizardSetting.AffterSimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.oServerUser) Then
+                ElseIf (m_WizardSetting.AffterSimpleAuthenticateMode = DataObjectV613.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.Server) Then
                     ' Zs-Bk作業項目_No8
                 End If
 
