@@ -229,6 +229,62 @@ Public Class Plugin176Tests
     End Sub
 
     <Fact>
+    Public Sub UserAddedFromATemplateIsWritten()
+        ' The program's templates (Systemdata\Template\Template.xml beside the data folder): the
+        ' second limits the total prints to 500.
+        Dim plugin As CIT5Ph42Plugin = NewPlugin()
+        plugin.DataFolderPath = Path.Combine(m_Folder, "Data") & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(plugin.DataFolderPath)
+        Dim templates As PluginDefine.Template.CTemplate = PluginDefine.Template.CTemplate.CreateInstance(Path.Combine(m_Folder, "Template", "Template.xml"))
+        templates.UserTemplateList.Add(New PluginDefine.Template.CUserSettingTemplate With {.TemplateName = "Standard", .IsDefault = True})
+        templates.UserTemplateList.Add(New PluginDefine.Template.CUserSettingTemplate With {.TemplateName = "Limited"})
+        templates.UserTemplateListV50.Add(New PluginDefine.Template.CUserSettingTemplateV50 With {.TemplateName = "Standard", .IsDefault = True})
+        Dim limited As New PluginDefine.Template.CUserSettingTemplateV50 With {.TemplateName = "Limited"}
+        limited.Template.AuthUserSetting.TotalPrint.IsLimitOn = True
+        limited.Template.AuthUserSetting.TotalPrint.LimitValue = 500
+        templates.UserTemplateListV50.Add(limited)
+        templates.Save()
+        Dim view As FDeviceView = Open(plugin)
+
+        ' The users page's Add: the template list, where Limited is chosen, then the user's editor.
+        Dim userView As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Assert.Equal({"FList", "FEdit"}, Answering(Sub() Find(Of Button)(userView, "btnAdd_AcsD").PerformClick(),
+                                                   Sub(dialog)
+                                                       Select Case dialog.Name
+                                                           Case "FList"
+                                                               Find(Of ListView)(dialog, "lstAuthTemplate").Items(1).Selected = True
+                                                           Case "FEdit"
+                                                               Find(Of TextBox)(dialog, "txtUserName").Text = "carol"
+                                                               Find(Of TextBox)(dialog, "txtPassword").Text = "carol-pass"
+                                                       End Select
+                                                   End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Dim carol As CUserInfo = reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Single(Function(u) u.AuthUserSetting.UserName = "carol")
+        Assert.Equal("carol-pass", carol.AuthUserSetting.Password)
+        Assert.True(carol.AuthUserSetting.TotalPrint.IsLimitOn)
+        Assert.Equal("500", carol.AuthUserSetting.TotalPrint.Limit)
+    End Sub
+
+    <Fact>
+    Public Sub UserEditedInItsEditorFromTheUsersPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim userView As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Dim list As ListView = Find(Of ListView)(userView, "lstUser")
+        ' As a click on bob's row: the page selects its first row when it fills the list.
+        list.Items(0).Selected = False
+        list.Items(Column(list, 1).ToList().IndexOf("bob")).Selected = True
+        Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(userView, "btnEdit_AcsD").PerformClick(),
+                                          Sub(dialog) Find(Of TextBox)(dialog, "txtPassword").Text = "bob-2026"))
+        Assert.True(Find(Of Button)(view, "btnWrite_AcsD").Enabled)
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal("bob-2026", reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Single(Function(u) u.AuthUserSetting.UserName = "bob").AuthUserSetting.Password)
+    End Sub
+
+    <Fact>
     Public Sub LocalFileSavedAndOpenedAgainGivesTheSameData()
         Dim plugin As CIT5Ph42Plugin = NewPlugin()
         Dim view As FDeviceView = Open(plugin)
