@@ -229,9 +229,10 @@ Public Class Plugin176Tests
     End Sub
 
     <Fact>
-    Public Sub UserAddedFromATemplateIsWritten()
+    Public Sub UserAndTrackAddedFromTemplatesAreWritten()
         ' The program's templates (Systemdata\Template\Template.xml beside the data folder): the
-        ' second limits the total prints to 500.
+        ' second user template limits the total prints to 500.
+        WithTracks()
         Dim plugin As CIT5Ph42Plugin = NewPlugin()
         plugin.DataFolderPath = Path.Combine(m_Folder, "Data") & Path.DirectorySeparatorChar
         Directory.CreateDirectory(plugin.DataFolderPath)
@@ -243,6 +244,8 @@ Public Class Plugin176Tests
         limited.Template.AuthUserSetting.TotalPrint.IsLimitOn = True
         limited.Template.AuthUserSetting.TotalPrint.LimitValue = 500
         templates.UserTemplateListV50.Add(limited)
+        templates.TrackTemplateList.Add(New PluginDefine.Template.CTrackSettingTemplate With {.TemplateName = "Department", .IsDefault = True})
+        templates.TrackTemplateListV50.Add(New PluginDefine.Template.CTrackSettingTemplateV50 With {.TemplateName = "Department", .IsDefault = True})
         templates.Save()
         Dim view As FDeviceView = Open(plugin)
 
@@ -258,6 +261,14 @@ Public Class Plugin176Tests
                                                                Find(Of TextBox)(dialog, "txtPassword").Text = "carol-pass"
                                                        End Select
                                                    End Sub))
+        ' The tracks page's Add: the track template list (its default taken), then the track's editor.
+        Dim trackView As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
+        Assert.Equal({"FList", "FEdit"}, Answering(Sub() Find(Of Button)(trackView, "btnAdd_AcsD").PerformClick(),
+                                                   Sub(dialog)
+                                                       If dialog.Name <> "FEdit" Then Return
+                                                       Find(Of TextBox)(dialog, "txtTrackID").Text = "7"
+                                                       Find(Of TextBox)(dialog, "txtTrackName").Text = "Studio"
+                                                   End Sub))
         Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
 
         Dim reopened As FDeviceView = Open(NewPlugin())
@@ -265,6 +276,7 @@ Public Class Plugin176Tests
         Assert.Equal("carol-pass", carol.AuthUserSetting.Password)
         Assert.True(carol.AuthUserSetting.TotalPrint.IsLimitOn)
         Assert.Equal("500", carol.AuthUserSetting.TotalPrint.Limit)
+        Assert.Contains("Studio", reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Select(Function(t) t.TrackSetting.TrackName))
     End Sub
 
     <Fact>
