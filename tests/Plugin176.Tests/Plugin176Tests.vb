@@ -288,12 +288,22 @@ Public Class Plugin176Tests
         list.Items(0).Selected = False
         list.Items(Column(list, 1).ToList().IndexOf("bob")).Selected = True
         Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(userView, "btnEdit_AcsD").PerformClick(),
-                                          Sub(dialog) Find(Of TextBox)(dialog, "txtPassword").Text = "bob-2026"))
+                                          Sub(dialog) Find(Of TextBox)(dialog, "txtUserName").Text = "robert"))
+        ' Both rows (as a Ctrl+click adds alice): the editor's password, as typed, goes to each.
+        list.Items(Column(list, 1).ToList().IndexOf("alice")).Selected = True
+        Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(userView, "btnEdit_AcsD").PerformClick(),
+                                          Sub(dialog)
+                                              Dim password As TextBox = Find(Of TextBox)(dialog, "txtPassword")
+                                              password.Text = "shared-2026"
+                                              password.Modified = True
+                                          End Sub))
         Assert.True(Find(Of Button)(view, "btnWrite_AcsD").Enabled)
         Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
 
         Dim reopened As FDeviceView = Open(NewPlugin())
-        Assert.Equal("bob-2026", reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Single(Function(u) u.AuthUserSetting.UserName = "bob").AuthUserSetting.Password)
+        Dim users As List(Of CUserInfo) = reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).ToList()
+        Assert.Equal("shared-2026", users.Single(Function(u) u.AuthUserSetting.UserName = "robert").AuthUserSetting.Password)
+        Assert.Equal("shared-2026", users.Single(Function(u) u.AuthUserSetting.UserName = "alice").AuthUserSetting.Password)
     End Sub
 
     <Fact>
