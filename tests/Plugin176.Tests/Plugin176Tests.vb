@@ -307,6 +307,26 @@ Public Class Plugin176Tests
     End Sub
 
     <Fact>
+    Public Sub WeeklyTimerChangedInItsPageIsWrittenAndOnTheDeviceWhenOpenedAgain()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim page As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AdminWeeklySettingType, "MfpWeeklyTimerSetting")
+        Find(Of CheckBox)(page.Controls.Find("ctlWeeklyTimerEnable", True)(0), "chkData_Acs").Checked = True
+        Dim saturday As Control = page.Controls.Find("ctlWeeklyTimerSat", True)(0)
+        Find(Of CheckBox)(saturday, "chkData_Acs").Checked = True
+        Find(Of NumericUpDown)(saturday, "numOnHour").Value = 9
+        Assert.True(Find(Of Button)(view, "btnWrite_AcsD").Enabled)
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        With reopened.TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.WeeklyTimer
+            Assert.True(.IsEnable)
+            Assert.True(.WeeklyTimerSettingList.GetItemByWeek("Sat").IsEnable)
+            Assert.Equal("9", .WeeklyTimerSettingList.GetItemByWeek("Sat").OnTime.Hour)
+            Assert.False(.WeeklyTimerSettingList.GetItemByWeek("Sun").IsEnable)
+        End With
+    End Sub
+
+    <Fact>
     Public Sub LocalFileSavedAndOpenedAgainGivesTheSameData()
         Dim plugin As CIT5Ph42Plugin = NewPlugin()
         Dim view As FDeviceView = Open(plugin)

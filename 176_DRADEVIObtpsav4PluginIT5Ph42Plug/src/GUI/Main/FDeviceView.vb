@@ -180,16 +180,21 @@ Namespace GUI.Main
                 If Not isRoot AndAlso Not HasView(nodeType) Then Continue For
                 Dim node As New TreeNode(m_ParameterInfo.FunctionStringArray(i)) With {.Tag = nodeType, .NodeFont = tvwFunction.Font}
                 m_ParameterInfo.FunctionNodeArray(i) = node
-                If isRoot Then
+                Dim adminRoot As TreeNode = m_ParameterInfo.FunctionNodeArray(CParameterInfo.TreeItem_AdminSetting)
+                If isRoot AndAlso nodeType <> NodeType.AdminRootType AndAlso nodeType.ToString().StartsWith("Admin") AndAlso adminRoot IsNot Nothing Then
+                    ' An admin group (power management, network, ...) stands under the admin root.
+                    adminRoot.Nodes.Add(node)
+                    parent = node
+                ElseIf isRoot Then
                     tvwFunction.Nodes.Add(node)
                     parent = node
                 ElseIf parent IsNot Nothing Then
                     parent.Nodes.Add(node)
                 End If
             Next
-            ' Roots without a child that has a window are dropped, but for the admin root, whose state
-            ' the tree's update reads.
-            For Each root As TreeNode In tvwFunction.Nodes.Cast(Of TreeNode).ToList()
+            ' Roots and admin groups without a child that has a window are dropped, but for the admin
+            ' root, whose state the tree's update reads.
+            For Each root As TreeNode In m_ParameterInfo.FunctionNodeArray(CParameterInfo.TreeItem_AdminSetting).Nodes.Cast(Of TreeNode).Concat(tvwFunction.Nodes.Cast(Of TreeNode)).ToList()
                 If root.Nodes.Count = 0 AndAlso Not HasView(CType(root.Tag, NodeType)) AndAlso root IsNot m_ParameterInfo.FunctionNodeArray(CParameterInfo.TreeItem_AdminSetting) Then
                     m_ParameterInfo.FunctionNodeArray(Array.IndexOf(m_ParameterInfo.FunctionValueArray, root.Tag)) = Nothing
                     root.Remove()
@@ -204,7 +209,8 @@ Namespace GUI.Main
             Select Case nodeType
                 Case NodeType.DeviceSystemType, NodeType.DeviceCounterType, _
                      NodeType.AuthAccountType, NodeType.AuthUserType, _
-                     NodeType.AddressRootType, NodeType.AddressSpeedDialType, NodeType.AddressGroupType
+                     NodeType.AddressRootType, NodeType.AddressSpeedDialType, NodeType.AddressGroupType, _
+                     NodeType.AdminWeeklySettingType
                     Return True
             End Select
             Return False
@@ -228,6 +234,8 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpAbbrSetting(info, device, m_ParameterInfo)
                 Case NodeType.AddressGroupType
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
+                Case NodeType.AdminWeeklySettingType
+                    Return New MdiChild.AdminSetting.PowerManage.MfpWeeklyTimerSetting(info, device, m_ParameterInfo)
             End Select
             Return Nothing
         End Function

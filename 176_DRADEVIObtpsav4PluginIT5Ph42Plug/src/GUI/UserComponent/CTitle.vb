@@ -11,7 +11,7 @@ Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Define.Objects.Defines.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Define.Objects.Defines.Parameter.CDefineItem
 #End If
 Namespace GUI.UserComponent
-	Public Class CTitle
+	Partial Public Class CTitle
 
 		'
 		' Display tooltip when mouse is focusing on control

@@ -1,6 +1,13 @@
+' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined: its names and device data are V6.1.3's.
+#If IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.AdminSetting.Permanent
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common
 Imports DRADEVIO.bt.psa.v4.DataObjectV62.Device.AdminSetting.Permanent
 Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Library
+#End If
 
 Namespace GUI.MdiChild.AdminSetting.Common
     ''' <summary>
@@ -14,18 +21,30 @@ Namespace GUI.MdiChild.AdminSetting.Common
         Private Const COLUMN_VALUE As Integer = 2
 
         Private myControl As Control
+#If IT5PH42PLUGIN Then
+        Private myOriginalDeviceAdminSetting As DataObjectV613.Device.CDeviceAdminSetting
+#Else
         Private myOriginalDeviceAdminSetting As DataObjectV62.Device.CDeviceAdminSetting
+#End If
         Private mySettingList As ListView
         Private myParameterInfo As CParameterInfo
         Private myLdapIndex As Integer
+#If IT5PH42PLUGIN Then
+        Private myDevice As DataObjectV613.CDevice
+#Else
         Private myDevice As DataObjectV62.CDevice
+#End If
         Private mySelectedIndex As Integer
 
         ''' <summary>
         ''' objControl is the page, objOriginalDeviceAdminSetting the settings read from the device,
         ''' which the page's data is compared with.
         ''' </summary>
+#If IT5PH42PLUGIN Then
+        Public Sub New(ByVal objControl As Control, ByVal objOriginalDeviceAdminSetting As DataObjectV613.Device.CDeviceAdminSetting, ByVal objSettingList As ListView, ByVal objParameterInfo As CParameterInfo, Optional ByVal intLdapIndex As Integer = -1)
+#Else
         Public Sub New(ByVal objControl As Control, ByVal objOriginalDeviceAdminSetting As DataObjectV62.Device.CDeviceAdminSetting, ByVal objSettingList As ListView, ByVal objParameterInfo As CParameterInfo, Optional ByVal intLdapIndex As Integer = -1)
+#End If
             myControl = objControl
             myOriginalDeviceAdminSetting = objOriginalDeviceAdminSetting
             mySettingList = objSettingList
@@ -34,7 +53,11 @@ Namespace GUI.MdiChild.AdminSetting.Common
         End Sub
 
         ''' <summary>Takes the device whose data the page edits.</summary>
+#If IT5PH42PLUGIN Then
+        Public Sub InitControl(ByVal enmFunctionTreeNodeType As CIT5Ph42PluginTypes.FunctionTreeNodeType, ByVal objParameterInfo As CParameterInfo, Optional ByVal objDevice As DataObjectV613.CDevice = Nothing)
+#Else
         Public Sub InitControl(ByVal enmFunctionTreeNodeType As CPelmeDorTypes.FunctionTreeNodeType, ByVal objParameterInfo As CParameterInfo, Optional ByVal objDevice As DataObjectV62.CDevice = Nothing)
+#End If
             myDevice = objDevice
         End Sub
 
@@ -103,7 +126,11 @@ Namespace GUI.MdiChild.AdminSetting.Common
         ''' Takes the page's values into objDevice's data, then refreshes the admin tree, which reviews
         ''' the page's rows and switches the write button on for a change.
         ''' </summary>
+#If IT5PH42PLUGIN Then
+        Public Sub DataChengedProcess(ByVal enmType As CConst.TypeAdminSetting, ByVal objParameterInfo As CParameterInfo, ByVal objDevice As DataObjectV613.CDevice)
+#Else
         Public Sub DataChengedProcess(ByVal enmType As CConst.TypeAdminSetting, ByVal objParameterInfo As CParameterInfo, ByVal objDevice As DataObjectV62.CDevice)
+#End If
             CType(myControl, PowerManage.MfpWeeklyTimerSetting).GUIToObject(objDevice.DeviceData.DeviceAdminSetting)
             objParameterInfo.UpdateTree_Admin(objDevice)
         End Sub

@@ -1,5 +1,11 @@
+' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined: its device data is V6.1.3's.
+#If IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.AdminSetting.Permanent.Parameter
+Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV62.Device.AdminSetting.Permanent.Parameter
 Imports DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common
+#End If
 
 Namespace GUI.MdiChild.AdminSetting.UserControl
     ''' <summary>

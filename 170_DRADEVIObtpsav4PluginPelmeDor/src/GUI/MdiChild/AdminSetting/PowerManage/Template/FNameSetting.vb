@@ -1,4 +1,9 @@
+' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined: its names and device data are V6.1.3's.
+#If IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Library
+#End If
 
 Namespace GUI.MdiChild.AdminSetting.PowerManage.Template
     ''' <summary>
@@ -13,7 +18,11 @@ Namespace GUI.MdiChild.AdminSetting.PowerManage.Template
         Friend WithEvents btnOK As New Button With {.Name = "btnOK", .Left = 180, .Top = 72, .Width = 88}
         Friend btnCancel As New Button With {.Name = "btnCancel", .Left = 276, .Top = 72, .Width = 88, .DialogResult = DialogResult.Cancel}
 
+#If IT5PH42PLUGIN Then
+        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV613.CDevice)
+#Else
         Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV62.CDevice)
+#End If
             Me.Name = "FNameSetting"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
             Me.ClientSize = New Drawing.Size(380, 110)
