@@ -74,9 +74,9 @@ Namespace GUI.MdiChild.AdminSetting.UserControl
             Show(_LunchTime.IsEnable, _LunchTime.OffTime, _LunchTime.OnTime)
         End Sub
 
-        ''' <summary>One day of the weekly timer.</summary>
+        ''' <summary>One day of the weekly timer; the day first shown stays the one GetData compares with (a template applied later shows other days).</summary>
         Public Sub SetData(ByVal _WeeklyTimerSetting As CWeeklyTimerSetting)
-            myInitWeeklyTimerSetting = _WeeklyTimerSetting.Copy()
+            If myInitWeeklyTimerSetting Is Nothing Then myInitWeeklyTimerSetting = _WeeklyTimerSetting.Copy()
             Show(_WeeklyTimerSetting.IsEnable, _WeeklyTimerSetting.OnTime, _WeeklyTimerSetting.OffTime)
         End Sub
 
@@ -85,7 +85,7 @@ Namespace GUI.MdiChild.AdminSetting.UserControl
             Take(_LunchTime.OffTime, _LunchTime.OnTime)
         End Sub
 
-        ''' <summary>The day, flagged edited (IsEditFlag, which the write sends) when it differs from the one SetData showed.</summary>
+        ''' <summary>The day, flagged edited (IsEditFlag, which the write sends) when it differs from the one SetData first showed.</summary>
         Public Sub GetData(ByRef _WeeklyTimerSetting As CWeeklyTimerSetting)
             _WeeklyTimerSetting.IsEnable = chkData_Acs.Checked
             Take(_WeeklyTimerSetting.OnTime, _WeeklyTimerSetting.OffTime)
