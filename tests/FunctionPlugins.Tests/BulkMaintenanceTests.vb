@@ -1,3 +1,4 @@
+Imports DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Wizard.track
 Imports DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Wizard.user
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
@@ -66,6 +67,24 @@ Public Class BulkMaintenanceTests
             wizard.Execute()
             For Each device As OpenApiDevice.DeviceServer In m_Devices
                 Assert.True(Users(device).Contains("carol"), String.Join(",", driver.Pages) & " | " & String.Join(" | ", driver.Messages) & " | " & String.Join(",", driver.Results))
+            Next
+        End Using
+    End Sub
+
+    Private Function Tracks(ByVal device As OpenApiDevice.DeviceServer) As IEnumerable(Of String)
+        Dim read As New CGetAuthentication(m_Folder, CDevice.VLANCase.Non) With {.HostAddress = "127.0.0.1:" & device.Port, .RegisteredMfpName = "stand-in", .AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD}
+        Assert.True(read.Execute())
+        Return read.TargetDevice.DeviceDataB02.Authentication.TrackCollection.Cast(Of CTrackInfo)().Select(Function(t) t.TrackSetting.TrackName)
+    End Function
+
+    <Fact>
+    Public Sub ATrackChangedInTheTrackWizardIsChangedOnTheDevice()
+        Dim wizard As New CTrackMaintenanceWizard(DeviceList(), Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption With {.BulkFunctionLogNearFullGoNext = True})
+        Using driver As New WizardDriver With {.AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD, .TrackName = "Office", .NewTrackName = "Studio"}
+            wizard.Execute()
+            For Each device As OpenApiDevice.DeviceServer In m_Devices
+                Dim names As IEnumerable(Of String) = Tracks(device)
+                Assert.True(names.Contains("Studio") AndAlso Not names.Contains("Office"), String.Join(",", names) & " | " & String.Join(",", driver.Pages) & " | " & String.Join(" | ", driver.Messages) & " | " & String.Join(",", driver.Results))
             Next
         End Using
     End Sub

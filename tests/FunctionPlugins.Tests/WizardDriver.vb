@@ -29,6 +29,9 @@ Friend Class WizardDriver
     Public CancelOn As String = ""
     ''' <summary>A user the bulk user wizard's edit page appends (its name; its password the name and "pw").</summary>
     Public NewUser As String = ""
+    ''' <summary>A track that the bulk track wizard's edit page opens in its editor (by its name), and the name it is given there.</summary>
+    Public TrackName As String = ""
+    Public NewTrackName As String = ""
 
     Public Sub New()
         AddHandler m_Timer.Tick, AddressOf Answer
@@ -98,6 +101,10 @@ Friend Class WizardDriver
                 Find(dialog, "txtUserName").Text = NewUser
                 Find(dialog, "txtPassword").Text = NewUser & "pw"
                 Click(dialog, Find(dialog, "btnOK"))
+            Case "FTrackEdit"
+                If Not m_Done.Add(dialog) Then Return
+                Find(dialog, "txtTrackName").Text = NewTrackName
+                Click(dialog, Find(dialog, "btnOK"))
             Case "FAdminPassword"
                 If Not m_Done.Add(dialog) Then Return
                 Find(dialog, "txtPassword").Text = AdminPassword
@@ -114,12 +121,13 @@ Friend Class WizardDriver
                     End If
                     ' The first page that has a file to pick opens its file dialog; a page that
                     ' lists devices (or users) gets them all marked; the user wizard's edit page
-                    ' appends NewUser.
-                    Dim pick As Control = If(Find(page, "btnSelect_Acs"), If(NewUser.Length > 0, Find(page, "btnAppend_Acs"), Nothing))
+                    ' appends NewUser; the track wizard's edit page opens TrackName's row in its editor.
+                    Dim edit As Control = If(TrackName.Length > 0, Find(page, "btnEdit_Acs"), Nothing)
+                    Dim pick As Control = If(Find(page, "btnSelect_Acs"), If(NewUser.Length > 0, Find(page, "btnAppend_Acs"), edit))
                     Dim list As ListView = CType(If(Find(page, "lstDevice"), If(pick IsNot Nothing, Find(page, "ltvDeviceList"), Nothing)), ListView)
                     If list IsNot Nothing Then
                         For Each item As ListViewItem In list.Items
-                            item.Selected = True
+                            item.Selected = edit Is Nothing OrElse item.SubItems(1).Text = TrackName
                         Next
                         ' as with the mouse, so that the page enables its buttons
                         GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(list, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})

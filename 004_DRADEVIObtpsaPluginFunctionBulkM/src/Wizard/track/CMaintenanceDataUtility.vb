@@ -67,7 +67,7 @@ Namespace Wizard.track
 					End If
 					' The key is always found, because the list was built from these same tracks.
 					dataIndex = trackNameList.IndexOfKey(key)
-					track.EditFlag = Device.Common.CEnumDefine.EEditFlag.PartlyUpdate
+					track.EditFlag = Device.Common.CEnumDefine.EEditFlag.NO_EDIT
 					' When several devices share a key, the track from the last device in
 					' _DeviceList order is the one stored.
 					result.DeviceDataB02.Authentication.TrackCollection(dataIndex) = track
@@ -222,10 +222,10 @@ Namespace Wizard.track
 
 				Dim DataSync As Boolean = MaintenanceDevice.DataSync(dataIndex)
 
-				' Delete, Update or sync all start from the tracks this device already has under
+				' Delete, MODIFY or sync all start from the tracks this device already has under
 				' that entry.
 				If newTrack.EditFlag = Device.Common.CEnumDefine.EEditFlag.Delete _
-					OrElse newTrack.EditFlag = Device.Common.CEnumDefine.EEditFlag.Update _
+					OrElse newTrack.EditFlag = Device.Common.CEnumDefine.EEditFlag.MODIFY _
 					OrElse DataSync _
 				Then
 
@@ -245,7 +245,7 @@ Namespace Wizard.track
 						work.EditFlag = Device.Common.CEnumDefine.EEditFlag.NewOrForceUpdate
 						result.DeviceData.Authentication.TrackCollection.Add(work)
 					End If
-				ElseIf newTrack.EditFlag = Device.Common.CEnumDefine.EEditFlag.NewOrForceUpdate Then
+				ElseIf newTrack.EditFlag = Device.Common.CEnumDefine.EEditFlag.APPEND Then
 					' A new entry is written to every device, with no lookup by relation.
 					result.DeviceData.Authentication.TrackCollection.Add(newTrack)
 				End If
@@ -332,7 +332,7 @@ Namespace Wizard.track
 			Dim result As Integer = 0
 			For index As Integer = 0 To MaintenanceDevice.DeviceData.Authentication.TrackCollection.Count - 1
 				Dim track As CTrackInfo = MaintenanceDevice.DeviceData.Authentication.TrackCollection(index)
-				If track.EditFlag = Device.Common.CEnumDefine.EEditFlag.Update Then
+				If track.EditFlag = Device.Common.CEnumDefine.EEditFlag.MODIFY Then
 					Dim Relations As CTargetRelationCollection = MaintenanceDevice.TargetRelationListList(index)
 					If Relations.Contains(hostAddress) Then
 						result += 1

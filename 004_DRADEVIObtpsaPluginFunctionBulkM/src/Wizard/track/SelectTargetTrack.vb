@@ -117,9 +117,9 @@ Public Class SelectTargetTrack
         For i As Integer = 0 To m_MaintenanceDevice.DeviceDataB02.Authentication.TrackCollection.Count - 1
             track = m_MaintenanceDevice.DeviceDataB02.Authentication.TrackCollection(i)
 
-            ' Only tracks created in this session are listed. Other tracks never get a row, so
+            ' Only tracks as loaded (not yet edited) are listed. Other tracks never get a row, so
             ' they cannot be picked here.
-            If track.EditFlag = Device.Common.CEnumDefine.EEditFlag.Create Then
+            If track.EditFlag = Device.Common.CEnumDefine.EEditFlag.NO_EDIT Then
                 item = New ListViewItem("")
                 ' The Tag holds the track's index in TrackCollection. Every handler reads it back
                 ' with Convert.ToInt32 to reach DataSelected and the track.
@@ -178,9 +178,9 @@ Public Class SelectTargetTrack
             Dim track As Device.UserAuth.CTrackInfo
             track = Me.m_MaintenanceDevice.DeviceData.Authentication.TrackCollection(itemIndex)
 
-            ' Rows for tracks that are not Create show the editing status instead of a select
+            ' Rows for tracks that are edited show the editing status instead of a select
             ' state.
-            If track.EditFlag = Device.Common.CEnumDefine.EEditFlag.Create Then
+            If track.EditFlag = Device.Common.CEnumDefine.EEditFlag.NO_EDIT Then
                 If Me.m_MaintenanceDevice.DataSelected(itemIndex) Then
                     item.Text = STR_STATUS_SELECT
                 Else
@@ -227,8 +227,8 @@ Public Class SelectTargetTrack
             index = Convert.ToInt32(item.Tag)
             track = Me.m_MaintenanceDevice.DeviceData.Authentication.TrackCollection(index)
 
-            ' Only created tracks can be unselected. Selecting has no such check.
-            If track.EditFlag = Device.Common.CEnumDefine.EEditFlag.Create Then
+            ' Only unedited tracks can be unselected. Selecting has no such check.
+            If track.EditFlag = Device.Common.CEnumDefine.EEditFlag.NO_EDIT Then
                 Me.m_MaintenanceDevice.DataSelected(index) = False
             End If
         Next

@@ -216,7 +216,7 @@ Public Class TrackMaintenance
         ' folder.
         Dim wsdlPath As String
         Dim appDataPath As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
-        appDataPath &= "\DRADEVIO\PSDA"
+        appDataPath &= "\SYVOZA JALNEVO\PSDA"
         wsdlPath = appDataPath & "\Systemdata\Data\Define\Bulkmaintenance\WSDL\SetTrackSetting.wsdl"
         m_ValidateObject = New DataCheck.CValidator(wsdlPath, "Track", DataCheck.CDefineTrack.GetDefineKeyList())
         m_ValidateObject.Init()
