@@ -36,6 +36,12 @@ Public Class CDeviceListView
                 Return "DeviceName"
             Case "HostAddress"
                 Return "DeviceAddress"
+            Case "DeleteCount"
+                Return "Delete"
+            Case "UpdateCount"
+                Return "Modify"
+            Case "AppendCount"
+                Return "Add"
             Case Else
                 Return columnName
         End Select

@@ -70,10 +70,20 @@ Namespace Wizard.track
             End Set
         End Property
 
-        ''' <summary>The program's device-list columns, the wizard's default ones where none are saved.</summary>
+        ''' <summary>
+        ''' The program's device-list columns; where none are saved, the device columns the track
+        ''' pages fill (a track device has no VLAN network, so no network column).
+        ''' </summary>
         Public ReadOnly Property DeviceListSetting() As v2.Library.AppSetting.CAppGuiSetting Implements IWizardMain.DeviceListSetting
             Get
-                Return v2.Library.AppSetting.CAppGuiSetting.CreateInstance(DeviceListSettingPath)
+                Dim setting As v2.Library.AppSetting.CAppGuiSetting = v2.Library.AppSetting.CAppGuiSetting.CreateInstance(DeviceListSettingPath)
+                If setting.DeviceListListSetting Is Nothing Then
+                    setting.DeviceListListSetting = New v2.Library.GUI.ListViewLibrary.CListViewControl
+                    For Each columnName As String In New String() {"GroupName", "RegisterName", "SysName", "HostAddress", "ModelName"}
+                        setting.DeviceListListSetting.ListViewColumnDefineCollection.Add(New v2.Library.GUI.ListViewLibrary.CListViewColumnDefine(columnName, columnName, 100, HorizontalAlignment.Left, v2.Library.GUI.ListViewLibrary.CListViewControl.EComparerMode.String))
+                    Next
+                End If
+                Return setting
             End Get
         End Property
 
