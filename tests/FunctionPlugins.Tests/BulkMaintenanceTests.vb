@@ -90,6 +90,17 @@ Public Class BulkMaintenanceTests
     End Sub
 
     <Fact>
+    Public Sub ATrackAppendedInTheTrackWizardIsOnBothDevices()
+        Dim wizard As New CTrackMaintenanceWizard(DeviceList(), Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption With {.BulkFunctionLogNearFullGoNext = True})
+        Using driver As New WizardDriver With {.AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD, .NewTrackName = "Archive"}
+            wizard.Execute()
+            For Each device As OpenApiDevice.DeviceServer In m_Devices
+                Assert.True(Tracks(device).Contains("Archive"), String.Join(",", driver.Pages) & " | " & String.Join(" | ", driver.Messages))
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TheCustomPatternBoxesEnableAndDisableTheirPatternLists()
         Using editor As New DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Wizard.user.editor.FUserEdit
             Dim copyBox = CType(editor.Controls.Find("chkCopyCustomPatternEnable", True)(0), Windows.Forms.CheckBox)

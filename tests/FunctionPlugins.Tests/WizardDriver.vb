@@ -29,7 +29,7 @@ Friend Class WizardDriver
     Public CancelOn As String = ""
     ''' <summary>A user the bulk user wizard's edit page appends (its name; its password the name and "pw").</summary>
     Public NewUser As String = ""
-    ''' <summary>A track that the bulk track wizard's edit page opens in its editor (by its name), and the name it is given there.</summary>
+    ''' <summary>A track that the bulk track wizard's edit page opens in its editor (by its name; none to append one), and the name it is given there.</summary>
     Public TrackName As String = ""
     Public NewTrackName As String = ""
 
@@ -121,8 +121,8 @@ Friend Class WizardDriver
                     End If
                     ' The first page that has a file to pick opens its file dialog; a page that
                     ' lists devices (or users) gets them all marked; the user wizard's edit page
-                    ' appends NewUser; the track wizard's edit page opens TrackName's row in its editor.
-                    Dim edit As Control = If(TrackName.Length > 0, Find(page, "btnEdit_Acs"), Nothing)
+                    ' appends NewUser; the track wizard's edit page opens TrackName's row (or a new track) in its editor.
+                    Dim edit As Control = If(NewTrackName.Length > 0, Find(page, If(TrackName.Length > 0, "btnEdit_Acs", "btnAppend_Acs")), Nothing)
                     Dim pick As Control = If(Find(page, "btnSelect_Acs"), If(NewUser.Length > 0, Find(page, "btnAppend_Acs"), edit))
                     Dim list As ListView = CType(If(Find(page, "lstDevice"), If(pick IsNot Nothing, Find(page, "ltvDeviceList"), Nothing)), ListView)
                     If list IsNot Nothing Then
