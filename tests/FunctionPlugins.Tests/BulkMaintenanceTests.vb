@@ -1,5 +1,7 @@
+Imports DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Wizard.abbr
 Imports DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Wizard.track
 Imports DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Wizard.user
+Imports DRADEVIO.bt.psa.v2.Library.FileImportLib.Data
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
@@ -45,7 +47,7 @@ Public Class BulkMaintenanceTests
     Private Function DeviceList() As CDeviceManagementInfoCollection
         Dim list As CDeviceManagementInfoCollection = BulkConfigFileSettingTests.DeviceList(m_Devices)
         For Each info As CDeviceManagementInfo In list
-            For Each func As CEnumDefine.EFunction In {CEnumDefine.EFunction.UserAuth, CEnumDefine.EFunction.AccessCheck, CEnumDefine.EFunction._2_23_AuthLocalUser, CEnumDefine.EFunction.Fax}
+            For Each func As CEnumDefine.EFunction In {CEnumDefine.EFunction.UserAuth, CEnumDefine.EFunction.AccessCheck, CEnumDefine.EFunction._2_23_AuthLocalUser, CEnumDefine.EFunction.Fax, CEnumDefine.EFunction.HostAddress}
                 info.LoadConfigList.Add(New CLoadConfig(func) With {.DoLoad = False, .CanOperate = True})
             Next
             info.ShowOnList = True
@@ -57,6 +59,12 @@ Public Class BulkMaintenanceTests
         Dim read As New CGetAuthentication(m_Folder, CDevice.VLANCase.Non) With {.HostAddress = "127.0.0.1:" & device.Port, .RegisteredMfpName = "stand-in", .AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD}
         Assert.True(read.Execute())
         Return read.TargetDevice.DeviceDataB02.Authentication.UserCollection.Cast(Of CUserInfo)().Select(Function(u) u.AuthUserSetting.UserName)
+    End Function
+
+    Private Function Abbrs(ByVal device As OpenApiDevice.DeviceServer) As IEnumerable(Of String)
+        Dim read As New CGetAddress(m_Folder, CDevice.VLANCase.Non) With {.HostAddress = "127.0.0.1:" & device.Port, .RegisteredMfpName = "stand-in", .AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD}
+        Assert.True(read.Execute())
+        Return read.TargetDevice.DeviceDataB02.Address.AbbrCollection.Cast(Of Device.Address.CAbbr)().Select(Function(a) a.Name)
     End Function
 
     <Fact>
@@ -96,6 +104,26 @@ Public Class BulkMaintenanceTests
             wizard.Execute()
             For Each device As OpenApiDevice.DeviceServer In m_Devices
                 Assert.True(Tracks(device).Contains("Archive"), String.Join(",", driver.Pages) & " | " & String.Join(" | ", driver.Messages))
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnAddressBookEntryImportedFromACsvFileIsWrittenToBothDevices()
+        Dim csv As String = Path.Combine(m_Folder, "abbr.csv")
+        File.WriteAllText(csv, "name,key,mail" & vbCrLf & "Legal,legal,legal@example.com" & vbCrLf)
+        Dim wizard As New CAbbrMaintenanceWizard(DeviceList(), Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption With {.BulkFunctionLogNearFullGoNext = True})
+        ' as the program answers it: the file the user chooses, read into the request (not yet imported)
+        AddHandler wizard.OnFileImportExecute, Sub(request As CRequest, ByRef result As CResult)
+                                                   request.ImportData.FileName = csv
+                                                   request.ImportData.FileData = File.ReadAllText(csv)
+                                                   request.ImportData.FileLineData = File.ReadAllLines(csv)
+                                                   result = New CResult
+                                               End Sub
+        Using driver As New WizardDriver With {.AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD, .FilePath = csv}
+            wizard.Execute()
+            For Each device As OpenApiDevice.DeviceServer In m_Devices
+                Assert.True(Abbrs(device).Contains("Legal"), String.Join(",", driver.Pages) & " | " & String.Join(" | ", driver.Messages) & " | " & String.Join(",", driver.Results))
             Next
         End Using
     End Sub

@@ -109,6 +109,39 @@ Friend Class WizardDriver
                 If Not m_Done.Add(dialog) Then Return
                 Find(dialog, "txtPassword").Text = AdminPassword
                 Click(dialog, Find(dialog, "btnOK_Acs"))
+            Case "FFileImportFileSelecter"
+                ' the file-import library's pages (165): the first send mode, the header row
+                ' skipped, each field from the column at its own position, every record
+                If Not m_Done.Add(dialog) Then Return
+                Dim modes As CheckedListBox = CType(Find(dialog, "clbSendMode"), CheckedListBox)
+                modes.SelectedIndex = 0
+                modes.SetItemChecked(0, True)
+                Click(dialog, Find(dialog, "btnNext_Acs"))
+            Case "FCsvTextDelimiterSetting"
+                If Not m_Done.Add(dialog) Then Return
+                If CType(Find(dialog, "lstData"), ListView).Items.Count = 0 Then Activate(dialog)
+                CType(Find(dialog, "chkHeaderStartRow_Acs"), CheckBox).Checked = True
+                Click(dialog, Find(dialog, "btnNext_Acs"))
+            Case "FCsvTextItemSetting"
+                If Not m_Done.Add(dialog) Then Return
+                Dim items As ListView = CType(Find(dialog, "lstItems"), ListView)
+                Dim columns As ListView = CType(Find(dialog, "lstColumns"), ListView)
+                If items.Items.Count = 0 Then Activate(dialog)
+                For i As Integer = 0 To Math.Min(items.Items.Count, columns.Items.Count) - 1
+                    items.SelectedIndices.Clear() : items.Items(i).Selected = True
+                    columns.SelectedIndices.Clear() : columns.Items(i).Selected = True
+                    CType(Find(dialog, "btnSet_Acs"), Button).PerformClick()
+                Next
+                Click(dialog, Find(dialog, "btnNext_Acs"))
+            Case "FFileImportSelectRecord"
+                If Not m_Done.Add(dialog) Then Return
+                Dim records As ListView = CType(Find(dialog, "lstData"), ListView)
+                If records.Items.Count = 0 Then Activate(dialog)
+                For Each item As ListViewItem In records.Items
+                    item.Selected = True
+                Next
+                CType(Find(dialog, "btnSelect_Acs"), Button).PerformClick()
+                Click(dialog, Find(dialog, "btnImport_Acs"))
             Case "FWizardMain"
                 ' a page is shown once the wizard has checked its devices
                 If Find(dialog, "pnlClient_No").Controls.Count = 0 Then Return
@@ -123,7 +156,7 @@ Friend Class WizardDriver
                     ' lists devices (or users) gets them all marked; the user wizard's edit page
                     ' appends NewUser; the track wizard's edit page opens TrackName's row (or a new track) in its editor.
                     Dim edit As Control = If(NewTrackName.Length > 0, Find(page, If(TrackName.Length > 0, "btnEdit_Acs", "btnAppend_Acs")), Nothing)
-                    Dim pick As Control = If(Find(page, "btnSelect_Acs"), If(NewUser.Length > 0, Find(page, "btnAppend_Acs"), edit))
+                    Dim pick As Control = If(Find(page, "btnSelect_Acs"), If(NewUser.Length > 0, Find(page, "btnAppend_Acs"), If(FilePath.Length > 0, Find(page, "btnImportFromFile_Acs"), edit)))
                     Dim list As ListView = CType(If(Find(page, "lstDevice"), If(pick IsNot Nothing, Find(page, "ltvDeviceList"), Nothing)), ListView)
                     If list IsNot Nothing Then
                         For Each item As ListViewItem In list.Items
@@ -165,6 +198,11 @@ Friend Class WizardDriver
                                                      Messages.Add(ex.ToString())
                                                  End Try
                                              End Sub))
+    End Sub
+
+    ''' <summary>A page that fills its lists on its first activation, which Xvfb without a window manager may not give.</summary>
+    Private Shared Sub Activate(ByVal dialog As Form)
+        GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dialog, {EventArgs.Empty})
     End Sub
 
     ''' <summary>The named control anywhere below parent, Nothing when none.</summary>

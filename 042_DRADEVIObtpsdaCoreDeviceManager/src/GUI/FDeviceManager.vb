@@ -309,11 +309,27 @@ Namespace GUI
         End Sub
 
         ''' <summary>
-        ''' A wizard's file import (004's address book, users, tracks): the file-import library runs the
-        ''' request (the file dialog and the file read) and its result goes back to the wizard.
+        ''' A wizard's file import (004's address book, users, tracks): the file the user chooses is read
+        ''' into the file-import library's request, and the result goes back NONE (read, not yet imported),
+        ''' CANCEL or the read's error; the wizard imports it with the library (ExecuteLoad).
         ''' </summary>
         Private Sub function_FileImport(ByVal request As DRADEVIO.bt.psa.v2.Library.FileImportLib.Data.CRequest, ByRef result As DRADEVIO.bt.psa.v2.Library.FileImportLib.Data.CResult)
-            result = New DRADEVIO.bt.psa.v2.Library.FileImportLib.CFileImportController().Execute(request)
+            result = New DRADEVIO.bt.psa.v2.Library.FileImportLib.Data.CResult
+            Using dialog As New OpenFileDialog With {.Filter = "Text (*.txt;*.csv;*.ldif;*.ldf)|*.txt;*.csv;*.ldif;*.ldf|All files (*.*)|*.*"}
+                If dialog.ShowDialog(If(request.CommonSetting.ParentForm, CType(Me, IWin32Window))) <> DialogResult.OK Then
+                    result.Status = DRADEVIO.bt.psa.v2.Library.FileImportLib.Constant.Fixed.EStatus.CANCEL
+                    Return
+                End If
+                Try
+                    request.ImportData.FileData = IO.File.ReadAllText(dialog.FileName, System.Text.Encoding.Default)
+                Catch ex As IO.IOException
+                    result.Status = DRADEVIO.bt.psa.v2.Library.FileImportLib.Constant.Fixed.EStatus.ERROR_FILE_USE
+                    Return
+                End Try
+                request.ImportData.FileName = dialog.FileName
+                request.ImportData.FileLineData = request.ImportData.FileData.Replace(vbCrLf, vbLf).TrimEnd(ChrW(10)).Split(ChrW(10))
+                If request.ImportData.FileData = "" Then result.Status = DRADEVIO.bt.psa.v2.Library.FileImportLib.Constant.Fixed.EStatus.ERROR_FILE_EMPTY
+            End Using
         End Sub
 
         Private Sub function_ChangeDeviceManagement(ByVal info As CDeviceManagementInfo)
