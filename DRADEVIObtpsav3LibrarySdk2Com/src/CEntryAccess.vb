@@ -73,13 +73,13 @@ Public MustInherit Class CEntryAccess
     ''' Writes one entry of the maintenance wizards as its edit flag asks: a deleted one is deleted
     ''' by its key (AppReqDelete&lt;deleteFamily&gt;), an added or changed one is set as an entryName
     ''' element (AppReqSet&lt;family&gt;; one without a key is numbered by the device; 004 marks the entries
-    ''' it adds to a device Insert, the address entries it writes to a device Wizard_Updated and those it
-    ''' deletes Wizard_Deleted), any other
+    ''' it adds to a device Insert and the address entries it copies to a device
+    ''' Wizard_Updated), any other
     ''' (unchanged, not registered) is left.
     ''' </summary>
     Protected Function WriteEntry(ByVal flag As CEnumDefine.EEditFlag, ByVal family As String, ByVal deleteFamily As String, ByVal entryName As String, ByVal keyName As String, ByVal key As String, ByVal entry As Object) As Boolean
         Select Case flag
-            Case CEnumDefine.EEditFlag.Delete, CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.Wizard_Deleted
+            Case CEnumDefine.EEditFlag.Delete, CEnumDefine.EEditFlag.Deleted
                 Return DeleteEntry(deleteFamily, keyName, key)
             Case CEnumDefine.EEditFlag.Append, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modify, CEnumDefine.EEditFlag.Modified, _
                  CEnumDefine.EEditFlag.Update, CEnumDefine.EEditFlag.Write, CEnumDefine.EEditFlag.Edited, CEnumDefine.EEditFlag.Insert, CEnumDefine.EEditFlag.Wizard_Updated

@@ -109,6 +109,17 @@ Public Class BulkMaintenanceTests
     End Sub
 
     <Fact>
+    Public Sub AnAddressBookEntryRenamedInTheWizardIsRenamedOnBothDevices()
+        Dim wizard As New CAbbrMaintenanceWizard(DeviceList(), Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption With {.BulkFunctionLogNearFullGoNext = True})
+        Using driver As New WizardDriver With {.AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD, .NewName = "Accounts EU"}
+            wizard.Execute()
+            For Each device As OpenApiDevice.DeviceServer In m_Devices
+                Assert.True({"Sales", "Support", "Accounts EU"}.SequenceEqual(Abbrs(device)), String.Join(",", Abbrs(device)) & " | " & String.Join(",", driver.Pages) & " | " & String.Join(" | ", driver.Messages) & " | " & String.Join(",", driver.Results))
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AnAddressBookEntryImportedFromACsvFileIsWrittenToBothDevices()
         Dim csv As String = Path.Combine(m_Folder, "abbr.csv")
         File.WriteAllText(csv, "name,key,mail" & vbCrLf & "Legal,legal,legal@example.com" & vbCrLf)

@@ -32,6 +32,8 @@ Friend Class WizardDriver
     ''' <summary>A track that the bulk track wizard's edit page opens in its editor (by its name; none to append one), and the name it is given there.</summary>
     Public TrackName As String = ""
     Public NewTrackName As String = ""
+    ''' <summary>The name the address-book wizard's editor gives the first entry listed.</summary>
+    Public NewName As String = ""
 
     Public Sub New()
         AddHandler m_Timer.Tick, AddressOf Answer
@@ -105,6 +107,10 @@ Friend Class WizardDriver
                 If Not m_Done.Add(dialog) Then Return
                 Find(dialog, "txtTrackName").Text = NewTrackName
                 Click(dialog, Find(dialog, "btnOK"))
+            Case "FAbbrEditMail"
+                If Not m_Done.Add(dialog) Then Return
+                Find(dialog, "txtAbbrName").Text = NewName
+                Click(dialog, Find(dialog, "btnOK"))
             Case "FAdminPassword"
                 If Not m_Done.Add(dialog) Then Return
                 Find(dialog, "txtPassword").Text = AdminPassword
@@ -154,13 +160,14 @@ Friend Class WizardDriver
                     End If
                     ' The first page that has a file to pick opens its file dialog; a page that
                     ' lists devices (or users) gets them all marked; the user wizard's edit page
-                    ' appends NewUser; the track wizard's edit page opens TrackName's row (or a new track) in its editor.
-                    Dim edit As Control = If(NewTrackName.Length > 0, Find(page, If(TrackName.Length > 0, "btnEdit_Acs", "btnAppend_Acs")), Nothing)
+                    ' appends NewUser; the track wizard's edit page opens TrackName's row (or a new track) in its editor, the
+                    ' address-book wizard's its first entry.
+                    Dim edit As Control = If(NewTrackName.Length > 0, Find(page, If(TrackName.Length > 0, "btnEdit_Acs", "btnAppend_Acs")), If(NewName.Length > 0, Find(page, "btnEdit_Acs"), Nothing))
                     Dim pick As Control = If(Find(page, "btnSelect_Acs"), If(NewUser.Length > 0, Find(page, "btnAppend_Acs"), If(FilePath.Length > 0, Find(page, "btnImportFromFile_Acs"), edit)))
                     Dim list As ListView = CType(If(Find(page, "lstDevice"), If(pick IsNot Nothing, Find(page, "ltvDeviceList"), Nothing)), ListView)
                     If list IsNot Nothing Then
                         For Each item As ListViewItem In list.Items
-                            item.Selected = edit Is Nothing OrElse item.SubItems(1).Text = TrackName
+                            item.Selected = If(NewTrackName.Length > 0, edit Is Nothing OrElse item.SubItems(1).Text = TrackName, item.Index = 0 OrElse pick Is Nothing OrElse pick.Name <> "btnEdit_Acs")
                         Next
                         ' as with the mouse, so that the page enables its buttons
                         GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(list, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})

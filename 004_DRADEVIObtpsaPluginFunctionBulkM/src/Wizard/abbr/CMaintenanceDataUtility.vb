@@ -89,8 +89,8 @@ Namespace Wizard.abbr
                         Dim m_index As Integer = AbbrList.IndexOfKey(keyStr)
                         ' The flag is set on the device's baseline entry before DeviceData is
                         ' copied from DeviceDataB02. Both the baseline and the working set
-                        ' therefore start as Wizard_Initialized.
-                        abbr.EditFlag = CEnumDefine.EEditFlag.Wizard_Initialized
+                        ' therefore start as NoEdit.
+                        abbr.EditFlag = CEnumDefine.EEditFlag.NoEdit
                         ' Each device holding the key overwrites this slot with its own entry
                         ' object. The merged row therefore ends up as the entry of the last such
                         ' device in list order, and it shares that object rather than holding a
@@ -111,7 +111,7 @@ Namespace Wizard.abbr
                         Dim abbr As CAbbr = Dev.DeviceDataB02.Address.AbbrCollectionVLAN.Item(j)
                         keyStr = abbr.GetKeyString()
                         Dim m_index As Integer = AbbrList.IndexOfKey(keyStr)
-                        abbr.EditFlag = CEnumDefine.EEditFlag.Wizard_Initialized
+                        abbr.EditFlag = CEnumDefine.EEditFlag.NoEdit
                         m_MaintenanceData.DeviceDataB02.Address.AbbrCollection(m_index) = abbr
                         m_MaintenanceData.TargetDeviceCollection(m_index).Add(DevMngInfo)
                         m_MaintenanceData.TargetRelationListList.Item(m_index).Add(New CTargetRelation(Dev.HostAddress, i, j, CDevice.VLANCase.NW2))
@@ -126,7 +126,7 @@ Namespace Wizard.abbr
                         Dim abbr As CAbbr = Dev.DeviceDataB02.Address.AbbrCollectionVLAN.Item(j)
                         keyStr = abbr.GetKeyString()
                         Dim m_index As Integer = AbbrList.IndexOfKey(keyStr)
-                        abbr.EditFlag = CEnumDefine.EEditFlag.Wizard_Initialized
+                        abbr.EditFlag = CEnumDefine.EEditFlag.NoEdit
                         m_MaintenanceData.DeviceDataB02.Address.AbbrCollection(m_index) = abbr
                         m_MaintenanceData.TargetDeviceCollection(m_index).Add(DevMngInfo)
                         m_MaintenanceData.TargetRelationListList.Item(m_index).Add(New CTargetRelation(Dev.HostAddress, i, j, CDevice.VLANCase.NW2))
@@ -346,11 +346,11 @@ Namespace Wizard.abbr
                 Dim abbr As CAbbr = MaintenanceDevice.DeviceData.Address.AbbrCollection.Item(i)
 
                 Dim Sync As Boolean = MaintenanceDevice.DataSync.Item(i)
-                ' Deleted, None and synced rows are written per device. A host that holds the row
+                ' Deleted, modified and synced rows are written per device. A host that holds the row
                 ' gets its own entry back; a synced host that lacks it gets a copy of the merged
                 ' entry.
-                If abbr.EditFlag = CEnumDefine.EEditFlag.Wizard_Deleted OrElse _
-                    abbr.EditFlag = CEnumDefine.EEditFlag.None OrElse _
+                If abbr.EditFlag = CEnumDefine.EEditFlag.Delete OrElse _
+                    abbr.EditFlag = CEnumDefine.EEditFlag.Modify OrElse _
                     Sync = True Then
 
                     Dim targetRelationList As CTargetRelationCollection = MaintenanceDevice.TargetRelationListList.Item(i)
@@ -402,8 +402,8 @@ Namespace Wizard.abbr
                             newDevice.DeviceData.Address.AbbrCollectionVLAN.Add(newAbbr)
                         End If
                     End If
-                ElseIf abbr.EditFlag = CEnumDefine.EEditFlag.Wizard_Updated Then
-                    ' Wizard_Updated rows go to every device whose operation covers the network,
+                ElseIf abbr.EditFlag = CEnumDefine.EEditFlag.Append Then
+                    ' Appended rows go to every device whose operation covers the network,
                     ' whether or not this host has a relation for the row. The merged object
                     ' itself is added, not a copy.
                     If originalDevice.TypeOfOperation.Equals(CDevice.VLANCase.NONE) OrElse _
@@ -499,11 +499,11 @@ Namespace Wizard.abbr
                 End If
             Next
 
-            ' On NW2, Wizard_Updated rows whose send mode is neither Email nor Smb are subtracted,
+            ' On NW2, appended rows whose send mode is neither Email nor Smb are subtracted,
             ' because MakeWriteAbbrDevice never writes such rows to the VLAN collection.
             If FullCount > 0 AndAlso CDevice.VLANCase.NW2.Equals(typeOfNetwork) Then
                 For j As Integer = 0 To MaintenanceDevice.DeviceData.Address.AbbrCollection.Count - 1
-                    If CEnumDefine.EEditFlag.Wizard_Updated.Equals(MaintenanceDevice.DeviceData.Address.AbbrCollection.Item(j).EditFlag) Then
+                    If CEnumDefine.EEditFlag.Append.Equals(MaintenanceDevice.DeviceData.Address.AbbrCollection.Item(j).EditFlag) Then
                         If MaintenanceDevice.DeviceData.Address.AbbrCollection.Item(j).SendConfiguration.AddressInfo.SendMode.Equals("Email") = False AndAlso _
                            MaintenanceDevice.DeviceData.Address.AbbrCollection.Item(j).SendConfiguration.AddressInfo.SendMode.Equals("Smb") = False Then
 
@@ -519,7 +519,7 @@ Namespace Wizard.abbr
         End Function
 
         ''' <summary>
-        ''' Counts relations for this host and network on rows flagged Wizard_Deleted. A device
+        ''' Counts relations for this host and network on rows flagged Delete. A device
         ''' holding the key in two entries counts twice.
         ''' </summary>
         Public Shared Function GetCountDeleteAbbr(ByVal MaintenanceDevice As CMaintenanceDevice, ByVal hostAddress As String, ByVal typeOfNetwork As CDevice.VLANCase) As Integer
@@ -527,7 +527,7 @@ Namespace Wizard.abbr
             Dim FullCount As Integer = 0
             For i As Integer = 0 To MaintenanceDevice.DeviceData.Address.AbbrCollection.Count - 1
                 Dim abbr As CAbbr = MaintenanceDevice.DeviceData.Address.AbbrCollection.Item(i)
-                If abbr.EditFlag = CEnumDefine.EEditFlag.Wizard_Deleted Then
+                If abbr.EditFlag = CEnumDefine.EEditFlag.Delete Then
                     Dim targetRelationList As CTargetRelationCollection = MaintenanceDevice.TargetRelationListList.Item(i)
                     FullCount += targetRelationList.GetCount(hostAddress, typeOfNetwork)
                 End If
@@ -537,7 +537,7 @@ Namespace Wizard.abbr
         End Function
 
         ''' <summary>
-        ''' Counts rows flagged None as updates, once per relation for this host and network. This
+        ''' Counts rows flagged Modify as updates, once per relation for this host and network. This
         ''' matches MakeWriteAbbrDevice writing those rows back to each holding device.
         ''' </summary>
         Public Shared Function GetCountUpdateAbbr(ByVal MaintenanceDevice As CMaintenanceDevice, ByVal hostAddress As String, ByVal typeOfNetwork As CDevice.VLANCase) As Integer
@@ -545,7 +545,7 @@ Namespace Wizard.abbr
             Dim FullCount As Integer = 0
             For i As Integer = 0 To MaintenanceDevice.DeviceData.Address.AbbrCollection.Count - 1
                 Dim abbr As CAbbr = MaintenanceDevice.DeviceData.Address.AbbrCollection.Item(i)
-                If abbr.EditFlag = CEnumDefine.EEditFlag.None Then
+                If abbr.EditFlag = CEnumDefine.EEditFlag.Modify Then
                     Dim targetRelationList As CTargetRelationCollection = MaintenanceDevice.TargetRelationListList.Item(i)
                     FullCount += targetRelationList.GetCount(hostAddress, typeOfNetwork)
                 End If

@@ -133,9 +133,9 @@ Namespace Wizard.abbr
             Dim userSelectList As New ArrayList
             For i = 0 To m_MaintenanceDevice.DeviceDataB02.Address.AbbrCollection.Count - 1
                 Dim abb As Device.Address.CAbbr = m_MaintenanceDevice.DeviceDataB02.Address.AbbrCollection(i)
-                ' Only entries flagged Edit are listed. Every other row in the list comes from
+                ' Only unchanged entries (NoEdit) are listed. Every other row in the list comes from
                 ' these two loops.
-                If abb.EditFlag <> Device.Common.CEnumDefine.EEditFlag.Edit Then
+                If abb.EditFlag <> Device.Common.CEnumDefine.EEditFlag.NoEdit Then
                     Continue For
                 End If
                 Dim item As New ListViewItem("")
@@ -156,7 +156,7 @@ Namespace Wizard.abbr
 
             For i = 0 To m_MaintenanceDevice.DeviceDataB02.Address.AbbrCollectionVLAN.Count - 1
                 Dim abb As Device.Address.CAbbr = m_MaintenanceDevice.DeviceDataB02.Address.AbbrCollectionVLAN(i)
-                If abb.EditFlag <> Device.Common.CEnumDefine.EEditFlag.Edit Then
+                If abb.EditFlag <> Device.Common.CEnumDefine.EEditFlag.NoEdit Then
                     Continue For
                 End If
                 Dim item As New ListViewItem("")
@@ -249,9 +249,9 @@ Namespace Wizard.abbr
                 'ListViewに表示する項目の設定
                 abbr = m_MaintenanceDevice.DeviceData.Address.AbbrCollection(targetNumner)
 
-                ' Rows whose entry is not flagged Edit show the editing status instead of
+                ' Rows whose entry is not unchanged (NoEdit) show the editing status instead of
                 ' select/unselect.
-                If abbr.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                If abbr.EditFlag = CEnumDefine.EEditFlag.NoEdit Then
                     If m_MaintenanceDevice.DataSelected(targetNumner) Then
                         item.Text = STR_STATUS_SELECT
                     Else
@@ -292,9 +292,9 @@ Namespace Wizard.abbr
             For Each item As ListViewItem In ltvDeviceList.SelectedItems
                 targetNumber = System.Convert.ToInt32(item.Tag)
                 abbr = m_MaintenanceDevice.DeviceData.Address.AbbrCollection(targetNumber)
-                ' Only entries flagged Edit can be unselected. Any other highlighted row keeps its
+                ' Only unchanged entries (NoEdit) can be unselected. Any other highlighted row keeps its
                 ' state.
-                If abbr.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                If abbr.EditFlag = CEnumDefine.EEditFlag.NoEdit Then
                     m_MaintenanceDevice.DataSelected(targetNumber) = False
                 End If
 
