@@ -73,8 +73,8 @@ Public MustInherit Class CEntryAccess
     ''' Writes one entry of the maintenance wizards as its edit flag asks: a deleted one is deleted
     ''' by its key (AppReqDelete&lt;deleteFamily&gt;), an added or changed one is set as an entryName
     ''' element (AppReqSet&lt;family&gt;; one without a key is numbered by the device; 004 marks the entries
-    ''' it adds to a device Insert and the address entries it copies to a device
-    ''' Wizard_Updated), any other
+    ''' it adds to a device Insert, the address entries it copies to a device Wizard_Updated, and the synced
+    ''' tracks a device lacks NewOrForceUpdate), any other
     ''' (unchanged, not registered) is left.
     ''' </summary>
     Protected Function WriteEntry(ByVal flag As CEnumDefine.EEditFlag, ByVal family As String, ByVal deleteFamily As String, ByVal entryName As String, ByVal keyName As String, ByVal key As String, ByVal entry As Object) As Boolean
@@ -82,7 +82,8 @@ Public MustInherit Class CEntryAccess
             Case CEnumDefine.EEditFlag.Delete, CEnumDefine.EEditFlag.Deleted
                 Return DeleteEntry(deleteFamily, keyName, key)
             Case CEnumDefine.EEditFlag.Append, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modify, CEnumDefine.EEditFlag.Modified, _
-                 CEnumDefine.EEditFlag.Update, CEnumDefine.EEditFlag.Write, CEnumDefine.EEditFlag.Edited, CEnumDefine.EEditFlag.Insert, CEnumDefine.EEditFlag.Wizard_Updated
+                 CEnumDefine.EEditFlag.Update, CEnumDefine.EEditFlag.Write, CEnumDefine.EEditFlag.Edited, CEnumDefine.EEditFlag.Insert, CEnumDefine.EEditFlag.Wizard_Updated, _
+                 CEnumDefine.EEditFlag.NewOrForceUpdate
                 Return SetEntry(family, ToXml(entryName, entry), String.IsNullOrEmpty(key))
             Case Else
                 Return True

@@ -140,6 +140,26 @@ Public Class BulkMaintenanceTests
     End Sub
 
     <Fact>
+    Public Sub ATrackSyncedInTheTrackWizardIsWrittenToTheDeviceThatLacksIt()
+        ' the second stand-in without the track Lab
+        Dim data As New Xml.XmlDocument
+        data.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device-maintenance.xml"))
+        Dim lab As Xml.XmlNode = data.SelectSingleNode("//Track[TrackName='Lab']")
+        lab.ParentNode.RemoveChild(lab)
+        data.Save(Path.Combine(m_Folder, "device-without-lab.xml"))
+        m_Devices(1).Stop()
+        m_Devices(1) = New OpenApiDevice.DeviceServer(Path.Combine(m_Folder, "device-without-lab.xml"))
+        m_Devices(1).Start(0)
+        Dim wizard As New CTrackMaintenanceWizard(DeviceList(), Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption With {.BulkFunctionLogNearFullGoNext = True})
+        Using driver As New WizardDriver With {.AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD, .TrackName = "Lab", .NewTrackName = "Lab", .TrackSync = True}
+            wizard.Execute()
+            For Each device As OpenApiDevice.DeviceServer In m_Devices
+                Assert.True(Tracks(device).Contains("Lab"), String.Join(",", driver.Pages) & " | " & String.Join(" | ", driver.Messages) & " | " & String.Join(",", driver.Results))
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TheCustomPatternBoxesEnableAndDisableTheirPatternLists()
         Using editor As New DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Wizard.user.editor.FUserEdit
             Dim copyBox = CType(editor.Controls.Find("chkCopyCustomPatternEnable", True)(0), Windows.Forms.CheckBox)

@@ -34,6 +34,8 @@ Friend Class WizardDriver
     Public NewTrackName As String = ""
     ''' <summary>The name the address-book wizard's editor gives the first entry listed.</summary>
     Public NewName As String = ""
+    ''' <summary>Whether the track editor's Sync box is ticked (the track then written to every device).</summary>
+    Public TrackSync As Boolean
 
     Public Sub New()
         AddHandler m_Timer.Tick, AddressOf Answer
@@ -106,6 +108,7 @@ Friend Class WizardDriver
             Case "FTrackEdit"
                 If Not m_Done.Add(dialog) Then Return
                 Find(dialog, "txtTrackName").Text = NewTrackName
+                If TrackSync Then CType(Find(dialog, "chkSync"), CheckBox).Checked = True
                 Click(dialog, Find(dialog, "btnOK"))
             Case "FAbbrEditMail"
                 If Not m_Done.Add(dialog) Then Return
