@@ -79,6 +79,18 @@ Public Class BulkMaintenanceTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AUserChangedInTheUserWizardIsChangedOnBothDevices()
+        Dim wizard As New CUserMaintenanceWizard(DeviceList(), Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption With {.BulkFunctionLogNearFullGoNext = True})
+        Using driver As New WizardDriver With {.AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD, .NewName = "alicia"}
+            wizard.Execute()
+            For Each device As OpenApiDevice.DeviceServer In m_Devices
+                Dim names As IEnumerable(Of String) = Users(device)
+                Assert.True(names.Contains("alicia") AndAlso Not names.Contains("alice"), String.Join(",", names) & " | " & String.Join(",", driver.Pages) & " | " & String.Join(" | ", driver.Messages) & " | " & String.Join(",", driver.Results))
+            Next
+        End Using
+    End Sub
+
     Private Function Tracks(ByVal device As OpenApiDevice.DeviceServer) As IEnumerable(Of String)
         Dim read As New CGetAuthentication(m_Folder, CDevice.VLANCase.Non) With {.HostAddress = "127.0.0.1:" & device.Port, .RegisteredMfpName = "stand-in", .AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD}
         Assert.True(read.Execute())

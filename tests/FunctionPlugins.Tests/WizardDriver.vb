@@ -32,7 +32,7 @@ Friend Class WizardDriver
     ''' <summary>A track that the bulk track wizard's edit page opens in its editor (by its name; none to append one), and the name it is given there.</summary>
     Public TrackName As String = ""
     Public NewTrackName As String = ""
-    ''' <summary>The name the address-book wizard's editor gives the first entry listed.</summary>
+    ''' <summary>The name the address-book (or user) wizard's editor gives the first entry (user) listed.</summary>
     Public NewName As String = ""
     ''' <summary>Whether the track editor's Sync box is ticked (the track then written to every device).</summary>
     Public TrackSync As Boolean
@@ -102,8 +102,12 @@ Friend Class WizardDriver
                 Click(dialog, Find(dialog, "btnOK"))
             Case "FUserEdit"
                 If Not m_Done.Add(dialog) Then Return
-                Find(dialog, "txtUserName").Text = NewUser
-                Find(dialog, "txtPassword").Text = NewUser & "pw"
+                If NewName.Length > 0 Then
+                    Find(dialog, "txtUserName").Text = NewName
+                Else
+                    Find(dialog, "txtUserName").Text = NewUser
+                    Find(dialog, "txtPassword").Text = NewUser & "pw"
+                End If
                 Click(dialog, Find(dialog, "btnOK"))
             Case "FTrackEdit"
                 If Not m_Done.Add(dialog) Then Return
@@ -164,7 +168,7 @@ Friend Class WizardDriver
                     ' The first page that has a file to pick opens its file dialog; a page that
                     ' lists devices (or users) gets them all marked; the user wizard's edit page
                     ' appends NewUser; the track wizard's edit page opens TrackName's row (or a new track) in its editor, the
-                    ' address-book wizard's its first entry.
+                    ' address-book wizard's (and, with NewName, the user wizard's) its first entry.
                     Dim edit As Control = If(NewTrackName.Length > 0, Find(page, If(TrackName.Length > 0, "btnEdit_Acs", "btnAppend_Acs")), If(NewName.Length > 0, Find(page, "btnEdit_Acs"), Nothing))
                     Dim pick As Control = If(Find(page, "btnSelect_Acs"), If(NewUser.Length > 0, Find(page, "btnAppend_Acs"), If(FilePath.Length > 0, Find(page, "btnImportFromFile_Acs"), edit)))
                     Dim list As ListView = CType(If(Find(page, "lstDevice"), If(pick IsNot Nothing, Find(page, "ltvDeviceList"), Nothing)), ListView)

@@ -118,11 +118,11 @@ Public Class CMaintenanceDataUtility
 
 
                     networkIndex = memberSortedList.IndexOfKey(memberStrUserName)
-                    memberUserInfo.EditFlag = CEnumDefine.EEditFlag.Exist
+                    memberUserInfo.EditFlag = CEnumDefine.EEditFlag.None
                     ' A name held by several devices maps to one slot, and each later device
                     ' overwrites it. The row therefore ends up holding the user object from the
                     ' last device in _DeviceList that has the name. No copy is taken, so the row
-                    ' and that device's DeviceDataB02 entry are the same object, and the Exist
+                    ' and that device's DeviceDataB02 entry are the same object, and the None
                     ' flag set above is also set on the device's own entry.
                     memberMaintenanceDevice.DeviceDataB02.Authentication.UserCollection.Item(networkIndex) = memberUserInfo
 
@@ -143,7 +143,7 @@ Public Class CMaintenanceDataUtility
 
 
                     networkIndex = memberSortedList.IndexOfKey(memberStrUserName)
-                    memberUserInfo.EditFlag = CEnumDefine.EEditFlag.Exist
+                    memberUserInfo.EditFlag = CEnumDefine.EEditFlag.None
                     memberMaintenanceDevice.DeviceDataB02.Authentication.UserCollection.Item(networkIndex) = memberUserInfo
 
                     memberMaintenanceDevice.TargetDeviceCollection.Item(networkIndex).Add(memberDeviceManagementInfo)
@@ -355,13 +355,13 @@ Public Class CMaintenanceDataUtility
         ret.TypeOfOperation = originalDevice.TypeOfOperation
 
         ' Builds the device sent for writing, holding only the users to change on originalDevice.
-        ' Delete, Update and synced rows use the relations for this host address. Rows flagged
+        ' Delete, Modify and synced rows use the relations for this host address. Rows flagged
         ' Insert carry no relations and are added to every device as the same object, not a copy.
-        ' A Delete or Update row with no relation to this host adds nothing.
+        ' A Delete or Modify row with no relation to this host adds nothing.
         For memberIndex = 0 To MaintenanceDevice.DeviceData.Authentication.UserCollection.Count - 1 Step 1
             memberUser = MaintenanceDevice.DeviceData.Authentication.UserCollection.Item(memberIndex)
             wkIsSync = MaintenanceDevice.DataSync.Item(memberIndex)
-            If memberUser.EditFlag = CEnumDefine.EEditFlag.Delete OrElse memberUser.EditFlag = CEnumDefine.EEditFlag.Update OrElse wkIsSync Then
+            If memberUser.EditFlag = CEnumDefine.EEditFlag.Delete OrElse memberUser.EditFlag = CEnumDefine.EEditFlag.Modify OrElse wkIsSync Then
                 wkTargetRelationCollection = MaintenanceDevice.TargetRelationListList.Item(memberIndex)
 
                 wkTargetRelationCollection2 = wkTargetRelationCollection.ItemByHostAddress(wkHostAddress)
@@ -369,7 +369,7 @@ Public Class CMaintenanceDataUtility
                 If wkTargetRelationCollection2.Count > 0 Then
                     ' The device's own entry is copied, found through the relation's position, and
                     ' given the row's edit flag. A synced row the host already holds therefore
-                    ' goes out with whatever flag the row has, which can be Exist.
+                    ' goes out with whatever flag the row has, which can be None.
                     For Each wkTargetRelation In wkTargetRelationCollection2
                         wkUserInfo = originalDevice.DeviceData.Authentication.UserCollection.Item(wkTargetRelation.DataIndex).Copy
                         wkUserInfo.EditFlag = memberUser.EditFlag
@@ -764,7 +764,7 @@ Public Class CMaintenanceDataUtility
     End Function
 
     ''' <summary>
-    ''' Counts each Update row at most once per host, using the working flags in DeviceData rather
+    ''' Counts each Modify row at most once per host, using the working flags in DeviceData rather
     ''' than the baseline.
     ''' </summary>
     Public Shared Function GetCountUpdateUser(ByVal MaintenanceDevice As CMaintenanceDevice, ByVal hostAddress As String) As Integer
@@ -776,7 +776,7 @@ Public Class CMaintenanceDataUtility
         ret = 0
         For memberIndex = 0 To MaintenanceDevice.DeviceData.Authentication.UserCollection.Count - 1 Step 1
             wkUser = MaintenanceDevice.DeviceData.Authentication.UserCollection.Item(memberIndex)
-            If wkUser.EditFlag = CEnumDefine.EEditFlag.Update Then
+            If wkUser.EditFlag = CEnumDefine.EEditFlag.Modify Then
                 targetRelationCollection = MaintenanceDevice.TargetRelationListList.Item(memberIndex)
                 If targetRelationCollection.Contains(hostAddress) Then
                     ret += 1

@@ -112,7 +112,7 @@ Namespace Wizard.user
             For i As Integer = 0 To Me.m_MaintenanceDevice.DeviceDataB02.Authentication.UserCollection.Count - 1
                 tmpUserInfo = Me.m_MaintenanceDevice.DeviceDataB02.Authentication.UserCollection(i)
 
-                If tmpUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.e_Editing Then
+                If tmpUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.None Then
                     listItem = New ListViewItem("")
                     ' Tag holds the index into the source user collection, not the row position.
                     ' Every handler reads Tag to reach DataSelected and the user data, so rows
@@ -129,7 +129,7 @@ Namespace Wizard.user
             For i As Integer = 0 To Me.m_MaintenanceDevice.DeviceDataB02.Authentication.UserCollectionVLAN.Count - 1
                 tmpUserInfo = Me.m_MaintenanceDevice.DeviceDataB02.Authentication.UserCollectionVLAN(i)
 
-                If tmpUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.e_Editing Then
+                If tmpUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.None Then
                     listItem = New ListViewItem("")
                     listItem.Tag = i
                     listItem.SubItems.Add(tmpUserInfo.AuthUserSetting.UserName)
@@ -138,7 +138,7 @@ Namespace Wizard.user
                 End If
             Next
 
-            ' With no users being edited, this makes an empty array, and the label reads 0 of 0.
+            ' With no unedited users, this makes an empty array, and the label reads 0 of 0.
             ReDim listItemArray(listItemArrayContainer.Count - 1)
             For i As Integer = 0 To listItemArrayContainer.Count - 1
                 listItemArray(i) = DirectCast(listItemArrayContainer(i), ListViewItem)
@@ -177,8 +177,8 @@ Namespace Wizard.user
                 End If
 
                 Dim tmpUserInfo As Device.UserAuth.CUserInfo = Me.m_MaintenanceDevice.DeviceData.Authentication.UserCollection(index)
-                ' Users being edited show Select or Unselect status; any other user shows Editing.
-                If tmpUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.e_Editing Then
+                ' Users not yet edited show Select or Unselect status; an edited user shows Editing.
+                If tmpUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.None Then
 
                     If Me.m_MaintenanceDevice.DataSelected(index) Then
                         item.Text = Me.STR_STATUS_SELECT
@@ -214,8 +214,8 @@ Namespace Wizard.user
                 curIndex = Convert.ToInt32(item.Tag)
                 tmpUserInfo = Me.m_MaintenanceDevice.DeviceData.Authentication.UserCollection(curIndex)
 
-                ' Only users being edited can be unmarked; others keep their DataSelected value.
-                If tmpUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.e_Editing Then
+                ' Only unedited users can be unmarked; others keep their DataSelected value.
+                If tmpUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.None Then
                     Me.m_MaintenanceDevice.DataSelected(curIndex) = False
                 End If
             Next
