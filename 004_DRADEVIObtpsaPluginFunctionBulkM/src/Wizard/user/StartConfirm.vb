@@ -61,9 +61,9 @@ Partial Public Class StartConfirm
     Private m_SortColumn As Integer = -1
     Private m_ListViewControl As CListViewControl
 
-    ''' <summary>The page's device list (its first column the row's own text).</summary>
+    ''' <summary>The page's device list: the users deleted, changed and added on each device, then the device columns.</summary>
     Private Sub initListView()
-        m_ListViewControl = common.CDeviceListView.InitListView(ltvDeviceList, m_DeviceListSetting, "Status")
+        m_ListViewControl = common.CDeviceListView.InitListView(ltvDeviceList, m_DeviceListSetting, "DeleteCount", "UpdateCount", "AppendCount")
         RemoveHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
         AddHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
     End Sub

@@ -84,9 +84,9 @@ Public Class WriteUserDataResult
     Private m_ListViewControl As CListViewControl
     Private culture As CultureInfo
 
-    ''' <summary>The page's device list (its first column the row's own text).</summary>
+    ''' <summary>The page's device list (its first column the row's own text, then the users deleted, changed and added on each device).</summary>
     Private Sub initListView()
-        m_ListViewControl = common.CDeviceListView.InitListView(ltvDeviceList, m_DeviceListSetting, "Status")
+        m_ListViewControl = common.CDeviceListView.InitListView(ltvDeviceList, m_DeviceListSetting, "Status", "DeleteCount", "UpdateCount", "AppendCount")
         RemoveHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
         AddHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
     End Sub
