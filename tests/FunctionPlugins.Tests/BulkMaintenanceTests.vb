@@ -1,7 +1,6 @@
 Imports DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Wizard.abbr
 Imports DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Wizard.track
 Imports DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Wizard.user
-Imports DRADEVIO.bt.psa.v2.Library.FileImportLib.Data
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
@@ -127,26 +126,6 @@ Public Class BulkMaintenanceTests
             wizard.Execute()
             For Each device As OpenApiDevice.DeviceServer In m_Devices
                 Assert.True({"Sales", "Support", "Accounts EU"}.SequenceEqual(Abbrs(device)), String.Join(",", Abbrs(device)) & " | " & String.Join(",", driver.Pages) & " | " & String.Join(" | ", driver.Messages) & " | " & String.Join(",", driver.Results))
-            Next
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub AnAddressBookEntryImportedFromACsvFileIsWrittenToBothDevices()
-        Dim csv As String = Path.Combine(m_Folder, "abbr.csv")
-        File.WriteAllText(csv, "name,key,mail" & vbCrLf & "Legal,legal,legal@example.com" & vbCrLf)
-        Dim wizard As New CAbbrMaintenanceWizard(DeviceList(), Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption With {.BulkFunctionLogNearFullGoNext = True})
-        ' as the program answers it: the file the user chooses, read into the request (not yet imported)
-        AddHandler wizard.OnFileImportExecute, Sub(request As CRequest, ByRef result As CResult)
-                                                   request.ImportData.FileName = csv
-                                                   request.ImportData.FileData = File.ReadAllText(csv)
-                                                   request.ImportData.FileLineData = File.ReadAllLines(csv)
-                                                   result = New CResult
-                                               End Sub
-        Using driver As New WizardDriver With {.AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD, .FilePath = csv}
-            wizard.Execute()
-            For Each device As OpenApiDevice.DeviceServer In m_Devices
-                Assert.True(Abbrs(device).Contains("Legal"), String.Join(",", driver.Pages) & " | " & String.Join(" | ", driver.Messages) & " | " & String.Join(",", driver.Results))
             Next
         End Using
     End Sub

@@ -6,11 +6,14 @@ Imports DRADEVIO.bt.psda.Core.DeviceManager.GUI
 Imports DRADEVIO.bt.psda.Core.DeviceManager.plugin.loader
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+Imports DRADEVIO.bt.psa.v3.DataObjectV30B
+Imports DRADEVIO.bt.psa.v3.Library.Sdk2Com
 Imports DRADEVIO.OpenAPISDK.BaseLayer
 
 ''' <summary>
 ''' The device manager's Functions menu: the function plugins found in the runtime folder (003, 119, 141, and 004's three wizards), and the
-''' config-file plugin (003) run from it over two stand-in devices (stubs/OpenApiDevice) of the list.
+''' config-file plugin (003) and 004's address-book wizard run from it over two stand-in devices (stubs/OpenApiDevice, Sdk2Com.Tests'
+''' device-maintenance.xml) of the list.
 ''' </summary>
 Public Class FunctionsMenuTests
     Implements IDisposable
@@ -34,7 +37,7 @@ Public Class FunctionsMenuTests
         context.SetValue("CoreDocumentFolder", m_Folder)
         m_Host = New FDeviceManager(context, New List(Of AbstractDevicePlugin) From {New CTestPlugin()}, CDevicePluginLoader.LoadFunctionPlugins(runtime))
         For i As Integer = 0 To 1
-            Dim server As New OpenApiDevice.DeviceServer(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device-certificates.xml"))
+            Dim server As New OpenApiDevice.DeviceServer(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device-maintenance.xml"))
             server.Start(0)
             m_Servers.Add(server)
             Dim device As Bean = m_Host.DeviceListManager.CreateNewDeviceBean()
@@ -123,6 +126,40 @@ Public Class FunctionsMenuTests
         Assert.Equal({1, 2, 3}, ReadSettings(m_Servers(1)))
         ' the other job still holds its device
         Assert.False(m_Host.DeviceLockManager.CanEdit(CJobUtility.GetJobID(), locked.GetValueAsString("Key")))
+    End Sub
+
+    ''' <summary>The names of the address book's entries that the device keeps.</summary>
+    Private Function Abbrs(ByVal server As OpenApiDevice.DeviceServer) As IEnumerable(Of String)
+        Dim read As New CGetAddress(m_Folder, CDevice.VLANCase.Non) With {.HostAddress = "127.0.0.1:" & server.Port, .RegisteredMfpName = "stand-in", .AdminPassword = ADMIN_PASSWORD}
+        Assert.True(read.Execute())
+        Return read.TargetDevice.DeviceDataB02.Address.AbbrCollection.Cast(Of Device.Address.CAbbr)().Select(Function(a) a.Name)
+    End Function
+
+    <Fact>
+    Public Sub AddressBookEntryImportedFromACsvFileIsWrittenToBothDevices()
+        ' The definitions 004 ships, in the user's data folder as the program installs them.
+        Dim definitions As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Systemdata", "Data", "Define")
+        For Each source As String In Directory.GetFiles(definitions, "*", SearchOption.AllDirectories)
+            Dim target As String = Path.Combine(m_Folder, "SYVOZA JALNEVO", "PSDA", "Systemdata", "Data", "Define", source.Substring(definitions.Length + 1))
+            Directory.CreateDirectory(Path.GetDirectoryName(target))
+            File.Copy(source, target)
+        Next
+        ' The stand-ins' audit log is nearly full: the user's option, where the program reads it, lets the write go on.
+        Dim optionFile As String = DRADEVIO.bt.psda.Core.DeviceManager.MainModule.MyApp.AppOptionFile
+        Directory.CreateDirectory(optionFile.Remove(optionFile.LastIndexOf("\"c)))
+        File.WriteAllText(optionFile, "<CAppOption><BulkFunctionLogNearFullGoNext>true</BulkFunctionLogNearFullGoNext></CAppOption>")
+        Dim csv As String = Path.Combine(m_Folder, "abbr.csv")
+        File.WriteAllText(csv, "name,key,mail" & vbCrLf & "Legal,legal,legal@example.com" & vbCrLf)
+        Try
+            Using driver As New WizardDriver With {.AdminPassword = ADMIN_PASSWORD, .FilePath = csv}
+                Assert.Empty(m_Host.RunFunction(GetType(DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Wizard.abbr.CAbbrMaintenanceWizard), m_Host.DeviceListManager.DeviceList))
+                For Each server As OpenApiDevice.DeviceServer In m_Servers
+                    Assert.True(Abbrs(server).Contains("Legal"), String.Join(",", driver.Pages) & " | " & String.Join(" | ", driver.Messages) & " | " & String.Join(",", driver.Results))
+                Next
+            End Using
+        Finally
+            File.Delete(optionFile)
+        End Try
     End Sub
 
 End Class
