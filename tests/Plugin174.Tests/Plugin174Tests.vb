@@ -220,12 +220,12 @@ Public Class Plugin174Tests
     Public Sub UserAddedFromATemplateAndUserEditedInTheirPageAreWrittenAndReadBack()
         WithTracks()
         Dim plugin As CIT5Ph33Plugin = NewPlugin()
-        ' The program's templates are read from Template\Template.xml beside the data folder.
+        ' The program's templates are read from Template\Template.xml beside the data folder: the
+        ' file the program ships, as its first start copies it there (its default user template).
         plugin.DataFolderPath = Path.Combine(m_Folder, "data") & Path.DirectorySeparatorChar
         Directory.CreateDirectory(plugin.DataFolderPath)
-        Dim templates As PluginDefine.Template.CTemplate = PluginDefine.Template.CTemplate.CreateInstance(Path.Combine(m_Folder, "Template", "Template.xml"))
-        templates.UserTemplateList.Add(New PluginDefine.Template.CUserSettingTemplate With {.TemplateName = "Staff"})
-        templates.Save()
+        Directory.CreateDirectory(Path.Combine(m_Folder, "Template"))
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Template.xml"), Path.Combine(m_Folder, "Template", "Template.xml"))
         Dim view As FDeviceView = Open(plugin)
         Dim userView As Form = ShowFunction(view, CIT5Ph33PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
         Assert.Equal({"FList", "FEdit"}, Answering(Sub() Find(Of Button)(userView, "btnAdd_AcsD").PerformClick(),
