@@ -373,6 +373,33 @@ Public Class Plugin170Tests
     End Sub
 
     <Fact>
+    Public Sub WeeklyTimerTemplateAppliedOnThePageIsWritten()
+        ' A template made on one window through the page's add button (Saturday on from 9, Monday off), not written.
+        Dim page As Form = ShowFunction(Open(NewPlugin()), CPelmeDorTypes.FunctionTreeNodeType.AdminWeeklySettingType, "MfpWeeklyTimerSetting")
+        Find(Of CheckBox)(page.Controls.Find("ctlWeeklyTimerEnable", True)(0), "chkData_Acs").Checked = True
+        Dim saturday As Control = page.Controls.Find("ctlWeeklyTimerSat", True)(0)
+        Find(Of CheckBox)(saturday, "chkData_Acs").Checked = True
+        Find(Of NumericUpDown)(saturday, "numOnHour").Value = 9
+        Find(Of CheckBox)(page.Controls.Find("ctlWeeklyTimerMon", True)(0), "chkData_Acs").Checked = False
+        Assert.Equal({"FNameSetting"}, Answering(Sub() Find(Of Button)(page, "bntAddTemplate_Acs").PerformClick(),
+                                                 Sub(dialog) Find(Of TextBox)(dialog, "txtTemplateName").Text = "Weekend"))
+
+        ' Another window of the device applies it from the template list and writes.
+        Dim view As FDeviceView = Open(NewPlugin())
+        page = ShowFunction(view, CPelmeDorTypes.FunctionTreeNodeType.AdminWeeklySettingType, "MfpWeeklyTimerSetting")
+        Assert.Equal({"FWeeklyTimerList"}, Answering(Sub() Find(Of Button)(page, "btnSelectTemplate_AcsD").PerformClick(),
+                                                     Sub(dialog) Assert.Single(Find(Of ListView)(dialog, "lstTemplate").Items.Cast(Of ListViewItem), Function(i) i.Text = "Weekend").Selected = True))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        With reopened.TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.WeeklyTimer.WeeklyTimerSettingList
+            Assert.True(.GetItemByWeek("Sat").IsEnable)
+            Assert.Equal("9", .GetItemByWeek("Sat").OnTime.Hour)
+            Assert.False(.GetItemByWeek("Mon").IsEnable)
+        End With
+    End Sub
+
+    <Fact>
     Public Sub ProgramKeyMadeInItsPageIsWrittenAndOnTheDeviceWhenOpenedAgain()
         Dim view As FDeviceView = Open(NewPlugin())
         Dim page As Form = ShowFunction(view, CPelmeDorTypes.FunctionTreeNodeType.AddressProgramType, "MfpProgramKeySetting")
