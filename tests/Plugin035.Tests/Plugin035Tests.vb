@@ -114,7 +114,7 @@ Public Class Plugin035Tests
         Return asked
     End Function
 
-    ''' <summary>The names of the entries the address book holds (a V7.1 load marks them Modified).</summary>
+    ''' <summary>The names of the entries the address book holds (a V7.1 load marks them Registered).</summary>
     Private Shared Function Registered(ByVal abbrs As CAbbrCollection) As IEnumerable(Of String)
         Return abbrs.Cast(Of CAbbr).Where(Function(a) a.EditFlag <> CEnumDefine.EEditFlag.NotRegistered).Select(Function(a) a.Name).ToList()
     End Function
@@ -166,13 +166,14 @@ Public Class Plugin035Tests
     <Fact>
     Public Sub ChangedEntryWrittenIsOnTheDeviceWhenOpenedAgain()
         Dim view As FDeviceView = Open(NewPlugin())
-        ' A speed dial renamed in its editor, opened from the speed-dial page on the entry's row.
+        ' A speed dial renamed in its editor, opened from the speed-dial page on the entry's row: a loaded
+        ' entry opens in it directly, with no send-mode question first.
         Dim abbrView As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
         Dim index As Integer = view.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).ToList().FindIndex(Function(a) a.Name = "Support")
         Dim dials As ListView = Find(Of ListView)(abbrView, "lstDial")
         dials.SelectedItems.Clear()
         dials.Items.Cast(Of ListViewItem).Single(Function(i) CInt(i.Tag) = index).Selected = True
-        Assert.Contains("FSingleEdit", Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(),
+        Assert.Equal({"FSingleEdit"}, Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(),
                                                  Sub(f)
                                                      If f.Name = "FSingleEdit" Then Find(Of TextBox)(f, "txtName").Text = "Service desk"
                                                  End Sub))

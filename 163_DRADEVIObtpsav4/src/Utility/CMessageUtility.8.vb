@@ -383,9 +383,9 @@ Namespace Utility
             Dim obj As Object = serializer.Deserialize(xmlNodeReader)
             If Not obj Is Nothing Then
                 Abbr = CType(obj, Device.Address.CAbbr)
-                ' Marks the entry as Modified so it is treated as changed after being loaded from
-                ' the device.
-                Abbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
+                ' Marks the entry as registered on the device (unchanged since the load), the flag
+                ' the write's update and delete lists compare.
+                Abbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                 Return True
             Else
                 Return False
