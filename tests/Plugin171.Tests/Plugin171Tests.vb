@@ -175,23 +175,30 @@ Public Class Plugin171Tests
         Assert.Contains("Imported desk", rightKey.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).Select(Function(a) a.Name))
     End Sub
 
+    ''' <summary>Restarts the stand-in on its data as the caller changes it.</summary>
+    Private Sub RestartDevice(ByVal change As Action(Of Xml.XmlDocument))
+        m_Device.Stop()
+        Dim data As New Xml.XmlDocument
+        data.Load(Path.Combine(m_Folder, "device.xml"))
+        change(data)
+        data.Save(Path.Combine(m_Folder, "device.xml"))
+        m_Device = New OpenApiDevice.DeviceServer(Path.Combine(m_Folder, "device.xml"))
+        m_Device.Start(0)
+    End Sub
+
     <Fact>
     Public Sub AuthRestoreWritesTheBackupsAuthSettingsToTheDevice()
         ' A device with a hard disk (the menu item needs one, and then user boxes, none here) whose
         ' users count on account tracks; the track counters a restore writes back are kept apart.
-        m_Device.Stop()
-        Dim data As New Xml.XmlDocument
-        data.Load(Path.Combine(m_Folder, "device.xml"))
-        data.SelectSingleNode("//Option/Hdd/*[local-name()='Installed']").InnerText = "true"
-        data.SelectSingleNode("//AuthSetting/TrackMode/*[local-name()='TrackType']").InnerText = "AccountPassword"
-        Dim boxes As Xml.XmlElement = data.CreateElement("UserBoxList")
-        boxes.SetAttribute("List", "BoxInfo")
-        boxes.SetAttribute("Key", "BoxID")
-        data.SelectSingleNode("/Device/Items").AppendChild(boxes)
-        data.SelectSingleNode("/Device/Items").AppendChild(data.CreateElement("TrackCounter"))
-        data.Save(Path.Combine(m_Folder, "device.xml"))
-        m_Device = New OpenApiDevice.DeviceServer(Path.Combine(m_Folder, "device.xml"))
-        m_Device.Start(0)
+        RestartDevice(Sub(data)
+                          data.SelectSingleNode("//Option/Hdd/*[local-name()='Installed']").InnerText = "true"
+                          data.SelectSingleNode("//AuthSetting/TrackMode/*[local-name()='TrackType']").InnerText = "AccountPassword"
+                          Dim boxes As Xml.XmlElement = data.CreateElement("UserBoxList")
+                          boxes.SetAttribute("List", "BoxInfo")
+                          boxes.SetAttribute("Key", "BoxID")
+                          data.SelectSingleNode("/Device/Items").AppendChild(boxes)
+                          data.SelectSingleNode("/Device/Items").AppendChild(data.CreateElement("TrackCounter"))
+                      End Sub)
         Dim file As String = Backup()
 
         Dim view As FDeviceView = Open(NewPlugin())
@@ -224,6 +231,27 @@ Public Class Plugin171Tests
 
         Dim reopened As FDeviceView = Open(NewPlugin())
         Assert.Equal(CAuthSetting.EAuthModeSimple_MideVan.TrackAccount, reopened.TargetDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
+    End Sub
+
+    <Fact>
+    Public Sub ChangeAuthModeFromUserAuthWithAccountTracksOffersTheOtherModesAndWritesTheOneChosen()
+        RestartDevice(Sub(data) data.SelectSingleNode("//AuthSetting/TrackMode/*[local-name()='TrackType']").InnerText = "AccountPassword")
+        Dim view As FDeviceView = Open(NewPlugin())
+        Assert.Equal(CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, view.TargetDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
+        Dim tree As TreeView = Find(Of TreeView)(view, "tvwFunction")
+        tree.SelectedNode = Assert.Single(Flatten(tree.Nodes), Function(n) CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthRootType.Equals(n.Tag))
+        Dim offered As New List(Of Object)
+        Answering(Sub() ClickMenu(view, "MenuItem_0_7"),
+                  Sub(dialog)
+                      For Each list As ListView In dialog.Controls.Find("lstAuthTemplate", True).Where(Function(c) c.Visible)
+                          offered.AddRange(list.Items.Cast(Of ListViewItem).Select(Function(i) i.Tag))
+                          Assert.Single(list.Items.Cast(Of ListViewItem), Function(i) CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer.Equals(i.Tag)).Selected = True
+                      Next
+                  End Sub)
+        Assert.Equal(New Object() {CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer, CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer}, offered)
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal(CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer, reopened.TargetDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
     End Sub
 
 End Class

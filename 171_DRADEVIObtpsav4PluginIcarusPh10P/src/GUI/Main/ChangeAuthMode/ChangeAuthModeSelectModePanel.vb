@@ -187,6 +187,25 @@ Public Class ChangeAuthModeSelectModePanel
                 Dim strDisplay1 As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.TrackAccount)
                 Dim lstSubItem1 As ListViewItem = Me.lstAuthTemplate.Items.Add(strDisplay1)
                 lstSubItem1.Tag = CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
+
+            Case DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer, DataObjectV65.Device.UserAuth.CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
+                If Not m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack Then
+                    Dim strDisplay As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack)
+                    Dim lstSubItem As ListViewItem = Me.lstAuthTemplate.Items.Add(strDisplay)
+                    lstSubItem.Tag = CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
+                End If
+
+                If Not m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer Then
+                    Dim strDisplay As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer)
+                    Dim lstSubItem As ListViewItem = Me.lstAuthTemplate.Items.Add(strDisplay)
+                    lstSubItem.Tag = CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
+                End If
+
+                If Not m_WizardSetting.Device.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan = CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer Then
+                    Dim strDisplay As String = CWizardResource.GetAuthModeDisplayExpression_MideVan(CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer)
+                    Dim lstSubItem As ListViewItem = Me.lstAuthTemplate.Items.Add(strDisplay)
+                    lstSubItem.Tag = CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
+                End If
         End Select
 
         Me.lstAuthTemplate.EndUpdate()
@@ -273,6 +292,20 @@ Public Class ChangeAuthModeSelectModePanel
                 End If
             Case CAuthSetting.EAuthModeSimple_MideVan.TrackPasswordOnly
                 If m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.TrackAccount Then
+                    ChgBoxOptionEnable(True)
+                Else
+                    ChgBoxOptionEnable(False)
+                End If
+            ' From TrackAndServer, only UserAuthAndTrack enables the options.
+            Case CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
+                If m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack Then
+                    ChgBoxOptionEnable(True)
+                Else
+                    ChgBoxOptionEnable(False)
+                End If
+            ' From UserAuthAndTrackAndServer, UserAuthAndTrack or TrackAndServer enables the options.
+            Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
+                If m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack OrElse m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer Then
                     ChgBoxOptionEnable(True)
                 Else
                     ChgBoxOptionEnable(False)
@@ -409,13 +442,14 @@ Public Class ChangeAuthModeSelectModePanel
     End Function
 
     ''' <summary>
-    ''' Under the "VendorKM" key mode, UserAuth and TrackAccount cannot be chosen as the target
-    ''' mode. Every other target, and every target under any other
+    ''' Under the "VendorKM" key mode, UserAuth, TrackAccount and UserAuthAndTrackAndServer cannot be
+    ''' chosen as the target mode. Every other target, and every target under any other
     ''' key mode, passes.
     ''' </summary>
     Private Function chkVendorKM() As Boolean
         If m_WizardSetting.Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.SystemPermanentSetting.KeyMode.Equals("VendorKM") Then
-            If m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.UserAuth OrElse m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.TrackAccount Then
+            If m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.UserAuth OrElse m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.TrackAccount _
+            OrElse m_WizardSetting.AffterSimpleAuthenticateMode = CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer Then
                 Return False
             End If
         End If

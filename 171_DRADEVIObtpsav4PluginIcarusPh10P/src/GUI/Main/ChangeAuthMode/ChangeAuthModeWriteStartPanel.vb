@@ -125,6 +125,15 @@ Public Class ChangeAuthModeWriteStartPanel
                 Case CAuthSetting.EAuthModeSimple_MideVan.TrackAccount
                     .AuthMode.AuthType = "None"
                     .TrackMode.TrackType = "AccountPassword"
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack
+                    .AuthMode.AuthType = "Device"
+                    .TrackMode.TrackType = "AccountPassword"
+                Case CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer
+                    .AuthMode.AuthType = "Server"
+                    .TrackMode.TrackType = "AccountPassword"
+                Case CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrackAndServer
+                    .AuthMode.AuthType = "DeviceAndServer"
+                    .TrackMode.TrackType = "AccountPassword"
             End Select
             .BoxOperation = m_WizardSetting.BoxDeleteOption
         End With
