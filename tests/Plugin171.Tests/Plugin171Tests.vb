@@ -235,7 +235,11 @@ Public Class Plugin171Tests
 
     <Fact>
     Public Sub ChangeAuthModeFromUserAuthWithAccountTracksOffersTheOtherModesAndWritesTheOneChosen()
-        RestartDevice(Sub(data) data.SelectSingleNode("//AuthSetting/TrackMode/*[local-name()='TrackType']").InnerText = "AccountPassword")
+        ' Account tracks, and their counters, which the write sets again when the new mode keeps tracks.
+        RestartDevice(Sub(data)
+                          data.SelectSingleNode("//AuthSetting/TrackMode/*[local-name()='TrackType']").InnerText = "AccountPassword"
+                          data.SelectSingleNode("/Device/Items").AppendChild(data.CreateElement("TrackCounter"))
+                      End Sub)
         Dim view As FDeviceView = Open(NewPlugin())
         Assert.Equal(CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, view.TargetDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
         Dim tree As TreeView = Find(Of TreeView)(view, "tvwFunction")
