@@ -492,9 +492,9 @@ Public Class MfpAbbrSetting
                         End If
 
                         ' If the edit matches the entry at the same index in DeviceDataB02, the
-                        ' flag read there is restored. Otherwise Already becomes Modify, None
-                        ' becomes Add, and any other flag is kept. A device entry that is edited
-                        ' becomes Modify; editing it back to its device values gives Already
+                        ' flag read there is restored. Otherwise Registered becomes Modified, NotRegistered
+                        ' becomes Appended, and any other flag is kept. A device entry that is edited
+                        ' becomes Modified; editing it back to its device values gives Registered
                         ' again.
                         If .EditAbbr.Equals(GetOriginalInfo(intObjectIndex)) Then
                             '同一データの場合、更新情報を元に戻す
@@ -899,9 +899,9 @@ Public Class MfpAbbrSetting
             For Each objSelectedItem As ListViewItem In lstDial.SelectedItems
                 Dim tmpabbr As DataObjectV71.Device.Address.CAbbr = Me.GetAbbr(CInt(objSelectedItem.Tag))
 
-                ' Entries that exist on the device (Modify, Already) become Delete so the removal
-                ' is sent. An entry only added here (Add) goes back to None, as do Illegal and
-                ' Unknown. None and Delete are left as they are.
+                ' Entries that exist on the device (Modified, Registered) become Deleted so the removal
+                ' is sent. An entry only added here (Appended) goes back to NotRegistered, as do OnError and
+                ' OnErrorDuplicate. NotRegistered and Deleted are left as they are.
                 Select Case tmpabbr.EditFlag
                     Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                         tmpabbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -1073,7 +1073,7 @@ Public Class MfpAbbrSetting
                         strValueDate = (New System.DateTime(Convert.ToInt32(.Year), Convert.ToInt32(.Month), Convert.ToInt32(.Day))).ToString()
                     End If
                 End With
-                ' An entry that fails validation is still pasted but flagged Illegal. strErrStatus
+                ' An entry that fails validation is still pasted but flagged OnError. strErrStatus
                 ' is shared across the loop.
                 If Not Utility.CAbbr.Validator(.Item(intRowIndex), strErrStatus, "", strValueDate, Me.m_ParameterInfo.IsSupportPrefixSuffix(Me.m_DeviceInfo)) Then
                     .Item(intRowIndex).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnError
@@ -1314,7 +1314,7 @@ Public Class MfpAbbrSetting
                 End If
 
                 ' The old slot is cleared by state. An entry known to the device (any flag but
-                ' Add) is marked Delete so the removal is sent. An entry only added here is reset
+                ' Appended) is marked Deleted so the removal is sent. An entry only added here is reset
                 ' to an empty slot.
                 If Me.GetAbbr(intDataIndex).EditFlag <> DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     Me.GetAbbr(intDataIndex).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -1567,7 +1567,7 @@ Public Class MfpAbbrSetting
         Dim intEmptyCount As Integer = 0
         With Me.m_DeviceInfo.DeviceData.Address
             For i As Integer = intFirstSelectIndex To .AbbrCollection.Count - 1
-                ' Any flag other than Modify, Add, Delete or Already counts as an empty slot here.
+                ' Any flag other than Modified, Appended, Deleted or Registered counts as an empty slot here.
                 Select Case .AbbrCollection.Item(i).EditFlag
                     Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                     Case Else
