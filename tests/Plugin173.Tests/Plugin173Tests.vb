@@ -248,6 +248,35 @@ Public Class Plugin173Tests
     End Sub
 
     <Fact>
+    Public Sub ProgramKeyMadeOnThePageThroughItsEditorIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim keyView As Form = ShowFunction(view, CiOpPh20PluginTypes.FunctionTreeNodeType.AddressProgramType, "MfpProgramKeySetting")
+        ' The user clicks the first (free) key: its mouse-up turns the page's buttons on.
+        Dim keys As ListView = Find(Of ListView)(keyView, "lstProgramKey")
+        keys.Items(0).Selected = True
+        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(keys, {New MouseEventArgs(MouseButtons.Left, 1, 4, 4, 0)})
+        ' A free key: its send mode first (e-mail), then its editor, where the user names it and gives its address.
+        Dim asked As List(Of String) = Answering(Sub() Find(Of Button)(keyView, "btnEdit_AcsD").PerformClick(),
+                                                 Sub(dialog)
+                                                     If dialog.Name = "FSelectMode" Then
+                                                         Find(Of RadioButton)(dialog, "rdoEmail_Acs").Checked = True
+                                                     Else
+                                                         Find(Of GUI.UserComponent.PsaInputText)(dialog, "txtName").Text = "Lab mail"
+                                                         Find(Of GUI.UserComponent.PsaInputText)(Find(Of GUI.Setting.Address.UserControl.UCtlEmail)(dialog, "ctlEmail"), "txtAddress").Text = "lab@example.com"
+                                                     End If
+                                                 End Sub)
+        Assert.Equal({"FSelectMode", "FSingleEdit"}, asked)
+        Assert.Equal("Add", keys.Items(0).SubItems(0).Text)
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Dim key As CProgramKey = reopened.TargetDevice.DeviceData.Address.ProgramKeyCollection(0)
+        Assert.Equal("Lab mail", key.Name)
+        Assert.Equal("Email", key.SendConfiguration.AddressInfo.SendMode)
+        Assert.Equal("lab@example.com", key.SendConfiguration.AddressInfo.EmailMode.ToInfo)
+    End Sub
+
+    <Fact>
     Public Sub LocalFileSavedAndOpenedAgainGivesTheSameData()
         Dim plugin As CiOpPh20Plugin = NewPlugin()
         Dim view As FDeviceView = Open(plugin)

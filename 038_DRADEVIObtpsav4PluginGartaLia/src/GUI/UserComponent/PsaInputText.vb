@@ -1,4 +1,8 @@
+#If IOPPH20PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define.Objects.Defines.Parameter
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Define.Objects.Defines.Parameter
+#End If
 
 Namespace GUI.UserComponent
     ''' <summary>

@@ -1,5 +1,7 @@
 #If GARTALIA Then
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
+#ElseIf IOPPH20PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
 #End If

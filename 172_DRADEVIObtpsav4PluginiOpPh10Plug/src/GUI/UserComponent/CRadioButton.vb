@@ -1,4 +1,4 @@
-' Plug-in 169 compiles this file too.
+' Plug-ins 169 and 173 compile this file too.
 Namespace GUI.UserComponent
     ''' <summary>
     ''' A radio button of the plugin's own controls (UCtl*), which set their texts themselves:

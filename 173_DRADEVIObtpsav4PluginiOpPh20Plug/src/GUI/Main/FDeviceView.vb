@@ -198,7 +198,8 @@ Namespace GUI.Main
                      CiOpPh20PluginTypes.FunctionTreeNodeType.AuthUserType, _
                      CiOpPh20PluginTypes.FunctionTreeNodeType.AddressRootType, _
                      CiOpPh20PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, _
-                     CiOpPh20PluginTypes.FunctionTreeNodeType.AddressGroupType
+                     CiOpPh20PluginTypes.FunctionTreeNodeType.AddressGroupType, _
+                     CiOpPh20PluginTypes.FunctionTreeNodeType.AddressProgramType
                     Return True
             End Select
             Return False
@@ -220,6 +221,8 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpAbbrSetting(info, device, m_ParameterInfo)
                 Case CiOpPh20PluginTypes.FunctionTreeNodeType.AddressGroupType
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
+                Case CiOpPh20PluginTypes.FunctionTreeNodeType.AddressProgramType
+                    Return New MdiChild.AddressSetting.MfpProgramKeySetting(info, device, m_ParameterInfo)
             End Select
             Return Nothing
         End Function

@@ -3,6 +3,8 @@ Option Explicit On
 Imports System.Windows.Forms
 #If GARTALIA Then
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
+#ElseIf IOPPH20PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 #End If

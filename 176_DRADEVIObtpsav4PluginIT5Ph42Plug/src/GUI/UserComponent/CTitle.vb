@@ -5,6 +5,10 @@ Imports System.Windows.Forms
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Define.Objects.Defines.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Define.Objects.Defines.Parameter.CDefineItem
+#ElseIf IOPPH20PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define.Objects.Defines.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define.Objects.Defines.Parameter.CDefineItem
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Define.Objects.Defines.Parameter
@@ -30,7 +34,7 @@ Namespace GUI.UserComponent
 
     End Sub
 
-#If Not GARTALIA Then
+#If Not GARTALIA AndAlso Not IOPPH20PLUGIN Then
         '
         ' Display necessary satus
         '

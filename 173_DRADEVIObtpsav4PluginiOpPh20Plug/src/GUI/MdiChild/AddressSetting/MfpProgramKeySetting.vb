@@ -599,12 +599,12 @@ Public Class MfpProgramKeySetting
     Private Function CreateOriginalInfo(ByVal intIndex As Integer,
                                          ByVal objEditProgramKey As CProgramKey) As CProgramKey
         ' The baseline for the edit comparison. For an unregistered original, it is the edited key
-        ' passed through SettingDefault and flagged UnsetDelete.
+        ' passed through SettingDefault and flagged NotRegistered.
         Select Case GetOriginalInfo(intIndex).EditFlag
-            Case EEditFlag.Deleted
+            Case EEditFlag.NotRegistered
                 Dim objOriginal As CProgramKey = objEditProgramKey.Copy
                 Utility.CProgramKey.SettingDefault(objOriginal)
-                objOriginal.EditFlag = EEditFlag.Deleted
+                objOriginal.EditFlag = EEditFlag.NotRegistered
                 Return objOriginal
 
             Case EEditFlag.Registered
@@ -703,7 +703,7 @@ Public Class MfpProgramKeySetting
 
                                     .EditProgramKey.EditFlag = EEditFlag.Modified
 
-                                Case EEditFlag.Deleted      '（未登録の場合）
+                                Case EEditFlag.NotRegistered      '（未登録の場合）
                                     '（追加状態とする）
 
                                     .EditProgramKey.EditFlag = EEditFlag.Appended
@@ -791,7 +791,7 @@ Public Class MfpProgramKeySetting
                             Select Case objAbbrFlag
                                 Case EEditFlag.Registered
                                     objEditProgramKey.EditFlag = EEditFlag.Modified
-                                Case EEditFlag.Deleted
+                                Case EEditFlag.NotRegistered
                                     objEditProgramKey.EditFlag = EEditFlag.Appended
                             End Select
 
@@ -906,7 +906,7 @@ Public Class MfpProgramKeySetting
                                 .EditFlag = EEditFlag.Deleted
                             Case EEditFlag.Appended
                                 '   追加中から削除する場合（未登録状態扱い）
-                                .EditFlag = EEditFlag.Deleted
+                                .EditFlag = EEditFlag.NotRegistered
                             Case EEditFlag.Appended, EEditFlag.Modified
                                 '   ＊状態で削除する場合
                                 .EditFlag = EEditFlag.Deleted

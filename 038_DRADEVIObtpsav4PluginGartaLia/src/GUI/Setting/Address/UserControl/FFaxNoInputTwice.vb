@@ -1,4 +1,8 @@
+#If IOPPH20PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
+#End If
 
 Namespace GUI.Setting.Address.UserControl
     ''' <summary>

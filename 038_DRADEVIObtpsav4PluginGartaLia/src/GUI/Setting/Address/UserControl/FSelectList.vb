@@ -1,4 +1,10 @@
+#If IOPPH20PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV42
+#End If
 
 Namespace GUI.Setting.Address.UserControl
     ''' <summary>
@@ -22,7 +28,7 @@ Namespace GUI.Setting.Address.UserControl
 
         Public Property SelectedID() As String = ""
 
-        Public Sub New(ByVal objOwner As Form, ByVal objParameterInfo As CParameterInfo, ByVal objDeviceInfo As DataObjectV42.CDevice, _
+        Public Sub New(ByVal objOwner As Form, ByVal objParameterInfo As CParameterInfo, ByVal objDeviceInfo As MfpData.CDevice, _
                        ByVal objList As ListView, ByVal strTitleKey As String, ByVal enmType As DataType)
             Me.Name = "FSelectList"
             Me.Owner = objOwner

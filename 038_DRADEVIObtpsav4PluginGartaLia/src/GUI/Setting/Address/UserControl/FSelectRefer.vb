@@ -1,4 +1,10 @@
+#If IOPPH20PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV42
+#End If
 
 Namespace GUI.Setting.Address.UserControl
     ''' <summary>
@@ -15,9 +21,9 @@ Namespace GUI.Setting.Address.UserControl
         Friend WithEvents btnOK As New Button With {.Name = "btnOK", .Text = "OK", .Left = 180, .Top = 80, .Width = 88}
         Friend btnCancel As New Button With {.Name = "btnCancel", .Text = "Cancel", .Left = 276, .Top = 80, .Width = 88, .DialogResult = DialogResult.Cancel}
 
-        Public Property ReferData() As DataObjectV42.Device.Address.Parameter.CReferLicence
+        Public Property ReferData() As MfpData.Device.Address.Parameter.CReferLicence
 
-        Public Sub New(ByVal objDeviceInfo As DataObjectV42.CDevice, ByVal objReferLicence As DataObjectV42.Device.Address.Parameter.CReferLicence, _
+        Public Sub New(ByVal objDeviceInfo As MfpData.CDevice, ByVal objReferLicence As MfpData.Device.Address.Parameter.CReferLicence, _
                        ByVal objParameterInfo As CParameterInfo, ByVal strHelpKey As String)
             ReferData = objReferLicence.Copy()
             Me.Name = "FSelectRefer"

@@ -1,5 +1,10 @@
+#If IOPPH20PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.UserComponent
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define.Objects.Defines.Parameter
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.UserComponent
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Define.Objects.Defines.Parameter
+#End If
 
 Namespace GUI.Setting.Address.UserControl
     ''' <summary>

@@ -18,7 +18,7 @@ Partial Class UCtlEmail
     '必要に応じて変更してください。
     Friend WithEvents lblAddress_Acs As System.Windows.Forms.Label
     Friend WithEvents grpSetting As System.Windows.Forms.GroupBox
-    Friend WithEvents txtAddress As DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.UserComponent.PsaInputText
+    Friend WithEvents txtAddress As GUI.UserComponent.PsaInputText
     Friend WithEvents grpSMime As System.Windows.Forms.GroupBox
     Friend WithEvents lblSMimeStates As System.Windows.Forms.Label
     Friend WithEvents btnSMimeDelete_AcsD As System.Windows.Forms.Button
@@ -31,7 +31,7 @@ Partial Class UCtlEmail
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.grpSetting = New System.Windows.Forms.GroupBox
-        Me.txtAddress = New DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.UserComponent.PsaInputText
+        Me.txtAddress = New GUI.UserComponent.PsaInputText
         Me.lblAddress_Acs = New System.Windows.Forms.Label
         Me.grpSMime = New System.Windows.Forms.GroupBox
         Me.lblSMimeStates = New System.Windows.Forms.Label

@@ -1,10 +1,18 @@
+#If IOPPH20PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.UserComponent
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address
 Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.UserComponent
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.Setting
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
 Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device
-
+#End If
 
 Namespace GUI.Setting.Address.UserControl
 Partial Public Class UCtlEmail

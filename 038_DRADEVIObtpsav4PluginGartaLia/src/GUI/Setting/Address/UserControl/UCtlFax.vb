@@ -1,6 +1,12 @@
+#If IOPPH20PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define.Objects.Address.CAbbr
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.UserComponent
 Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.GartaLia.Define.Objects.Address.CAbbr
+#End If
 
 Namespace GUI.Setting.Address.UserControl
     ''' <summary>
@@ -14,7 +20,7 @@ Namespace GUI.Setting.Address.UserControl
         Friend chkLine2 As CheckBox = AddCheck("Line2", "Send on line 2")
 
         Public Sub InitControl(ByVal objDefine As DefAbbr.CFaxMode, ByRef objLabelNecessary As Label, ByRef objToolTip As ToolTip, _
-                               ByVal blnFax2nd As Boolean, ByVal blnPrefixSuffix As Boolean)
+                               ByVal blnFax2nd As Boolean, Optional ByVal blnPrefixSuffix As Boolean = False)
             InitField(txtPhoneNumber, objDefine.PhoneNumber, PsaInputText.ControlType.Char, objLabelNecessary, objToolTip)
             chkLine2.Visible = blnFax2nd
         End Sub

@@ -16,7 +16,7 @@ Partial Class UCtlIfax
     Private components As System.ComponentModel.IContainer
 
     Friend WithEvents grpSetting As System.Windows.Forms.GroupBox
-    Friend WithEvents txtAddress As v4.Plugin.GartaLia.GUI.UserComponent.PsaInputText
+    Friend WithEvents txtAddress As GUI.UserComponent.PsaInputText
     Friend WithEvents grpResolution As System.Windows.Forms.GroupBox
     Friend WithEvents grpPaper As System.Windows.Forms.GroupBox
     Friend WithEvents grpCompression As System.Windows.Forms.GroupBox
@@ -53,7 +53,7 @@ Partial Class UCtlIfax
         Me.chkResolution_400_400 = New System.Windows.Forms.CheckBox
         Me.chkResolution_600_600 = New System.Windows.Forms.CheckBox
         Me.lblIfaxAddress_Acs = New System.Windows.Forms.Label
-        Me.txtAddress = New v4.Plugin.GartaLia.GUI.UserComponent.PsaInputText
+        Me.txtAddress = New GUI.UserComponent.PsaInputText
         Me.grpSetting.SuspendLayout()
         Me.grpCompression.SuspendLayout()
         Me.grpPaper.SuspendLayout()

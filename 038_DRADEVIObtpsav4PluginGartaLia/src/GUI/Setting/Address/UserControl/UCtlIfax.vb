@@ -1,3 +1,9 @@
+#If IOPPH20PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
+#Else
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV42
+#End If
+
 Namespace GUI.Setting.Address.UserControl
 
     ''' <summary>
@@ -6,7 +12,7 @@ Namespace GUI.Setting.Address.UserControl
     ''' </summary>
     Public Class UCtlIfax
 
-        Private myDeviceInfo As v4.DataObjectV42.CDevice
+        Private myDeviceInfo As MfpData.CDevice
 
 
         ''' -------------------------------------------------------------------------
@@ -26,11 +32,11 @@ Namespace GUI.Setting.Address.UserControl
         '''     デバイス情報のプロパティ</summary>
         ''' <remarks></remarks>
         ''' ------------------------------------------------------------------------
-        Public Property DeviceInformation() As v4.DataObjectV42.CDevice
+        Public Property DeviceInformation() As MfpData.CDevice
             Get
                 Return myDeviceInfo
             End Get
-            Set(ByVal Value As v4.DataObjectV42.CDevice)
+            Set(ByVal Value As MfpData.CDevice)
                 myDeviceInfo = Value
             End Set
         End Property
@@ -43,8 +49,8 @@ Namespace GUI.Setting.Address.UserControl
         ''' <remarks></remarks>
         ''' ------------------------------------------------------------------------
         Public Sub ObjectToGUI( _
-                    ByVal objIfaxMode As v4.DataObjectV42.Device.Address.Parameter.CIfaxMode, _
-                    ByVal objCapability As v4.DataObjectV42.Device.Address.Parameter.CCapability)
+                    ByVal objIfaxMode As MfpData.Device.Address.Parameter.CIfaxMode, _
+                    ByVal objCapability As MfpData.Device.Address.Parameter.CCapability)
 
             ' Both arguments must be non-null; With on Nothing throws at the first member access.
             With objIfaxMode
@@ -94,8 +100,8 @@ Namespace GUI.Setting.Address.UserControl
         ''' <remarks></remarks>
         ''' ------------------------------------------------------------------------
         Public Sub GUIToObject( _
-                        ByRef objIfaxMode As v4.DataObjectV42.Device.Address.Parameter.CIfaxMode, _
-                        ByRef objCapability As v4.DataObjectV42.Device.Address.Parameter.CCapability)
+                        ByRef objIfaxMode As MfpData.Device.Address.Parameter.CIfaxMode, _
+                        ByRef objCapability As MfpData.Device.Address.Parameter.CCapability)
 
             ' The parameters are ByRef but never reassigned; the caller's existing objects are
             ' changed in place.
@@ -151,7 +157,7 @@ Namespace GUI.Setting.Address.UserControl
         ''' <remarks></remarks>
         ''' ------------------------------------------------------------------------
         Public Sub InitControl( _
-                    ByVal objDefine As v4.Plugin.GartaLia.Define.Objects.Address.Parameter.Abbr.CIfaxMode, _
+                    ByVal objDefine As Define.Objects.Address.Parameter.Abbr.CIfaxMode, _
                     ByRef objLabelNecessary As Label, _
                     ByRef objToolTip As System.Windows.Forms.ToolTip)
 

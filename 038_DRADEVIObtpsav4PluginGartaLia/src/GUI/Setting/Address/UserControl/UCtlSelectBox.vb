@@ -1,6 +1,14 @@
+#If IOPPH20PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define.Objects.Address.CAbbr
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.UserComponent
 Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.GartaLia.Define.Objects.Address.CAbbr
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV42
+#End If
 
 Namespace GUI.Setting.Address.UserControl
     ''' <summary>
@@ -20,7 +28,7 @@ Namespace GUI.Setting.Address.UserControl
         End Sub
 
         Public Sub InitControl(ByVal objDefine As DefAbbr.CBoxMode, ByRef objToolTip As ToolTip, ByVal enmType As FSelectList.DataType, _
-                               ByVal objSecurity As DataObjectV42.Device.AdminSetting.Permanent.CSecurity)
+                               ByVal objSecurity As MfpData.Device.AdminSetting.Permanent.CSecurity)
             InitField(txtBoxID, objDefine.BoxID, PsaInputText.ControlType.Char, Nothing, objToolTip)
         End Sub
 

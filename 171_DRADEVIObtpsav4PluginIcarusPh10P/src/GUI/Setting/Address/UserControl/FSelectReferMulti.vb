@@ -5,6 +5,9 @@ Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
 #ElseIf GARTALIA Then
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV42
+#ElseIf IOPPH20PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65

@@ -22,9 +22,9 @@ Partial Class FSelectMode
     Public WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents grpSendMode As System.Windows.Forms.GroupBox
-    Friend WithEvents ctlSendMode As DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.Setting.Address.UserControl.UCtlSelectSendModeProgram
+    Friend WithEvents ctlSendMode As GUI.Setting.Address.UserControl.UCtlSelectSendModeProgram
     Friend WithEvents grpTargetModel As System.Windows.Forms.GroupBox
-    Friend WithEvents ctlTargetModel As DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.Setting.Address.UserControl.UCtlTargetDevice
+    Friend WithEvents ctlTargetModel As GUI.Setting.Address.UserControl.UCtlTargetDevice
 
     'メモ: 以下のプロシージャは Windows フォーム デザイナーで必要です。
     'Windows フォーム デザイナーを使用して変更できます。  
@@ -36,9 +36,9 @@ Partial Class FSelectMode
         Me.btnOK = New System.Windows.Forms.Button
         Me.btnCancel = New System.Windows.Forms.Button
         Me.grpSendMode = New System.Windows.Forms.GroupBox
-        Me.ctlSendMode = New DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.Setting.Address.UserControl.UCtlSelectSendModeProgram
+        Me.ctlSendMode = New GUI.Setting.Address.UserControl.UCtlSelectSendModeProgram
         Me.grpTargetModel = New System.Windows.Forms.GroupBox
-        Me.ctlTargetModel = New DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.Setting.Address.UserControl.UCtlTargetDevice
+        Me.ctlTargetModel = New GUI.Setting.Address.UserControl.UCtlTargetDevice
         Me.HelpProvider1 = New System.Windows.Forms.HelpProvider
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.grpSendMode.SuspendLayout()

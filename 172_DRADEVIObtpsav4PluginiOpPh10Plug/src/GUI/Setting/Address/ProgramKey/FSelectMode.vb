@@ -1,9 +1,20 @@
+#If IOPPH20PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV34
+Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting.Address.UserControl
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.Setting.Address.UserControl
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
+#End If
 
 Namespace GUI.Setting.Address.ProgramKey
 Public Class FSelectMode
@@ -106,7 +117,7 @@ Public Class FSelectMode
         Call GUIToObject(myEditProgramKey)
 
         '派生項目にデフォルト値を設定
-        Call DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Utility.CProgramKey.SetDefaultValue_ScanFax(myEditProgramKey)
+        Call Utility.CProgramKey.SetDefaultValue_ScanFax(myEditProgramKey)
 
         '画面 Form 閉じる。
         Me.DialogResult = DialogResult.OK
@@ -138,7 +149,7 @@ Public Class FSelectMode
             '宛先区分:IP ADDRESS FAX
             ctlSendMode.rdoIPAddressFax_Acs.Checked = True
             '相手先機種 設定
-            ctlSendMode_Changed(CEnumDefine.SendModeType.IPFAX)
+            ctlSendMode_Changed(CEnumDefine.SendModeType.IPAddressFax)
         ElseIf myParameterInfo.IsSupportIfax(myDeviceInfo) Then
             '宛先区分:I-Fax
             ctlSendMode.rdoIfax_Acs.Checked = True
@@ -148,14 +159,31 @@ Public Class FSelectMode
             'スピードダイアル宛先/グループ宛先
             ctlSendMode.rdoSpeedDial_Acs.Checked = True
             '相手先機種 設定
-            ctlSendMode_Changed(CEnumDefine.SendModeType.SPEED_DIAL)
+            ctlSendMode_Changed(CEnumDefine.SendModeType.Abbr)
         End If
 
     End Sub
 
-    Private Sub ctlSendMode_Changed(ByVal SendModeType As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType)
+    ''' <summary>
+    ''' Offers only the send modes the device supports (speed dial, group and no destination always).
+    ''' </summary>
+    Private Sub ctlSendMode_SetEnable()
+        With ctlSendMode
+            .EmailEnabled = myParameterInfo.IsSupportEmail(myDeviceInfo)
+            .FtpEnabled = myParameterInfo.IsSupportFtp(myDeviceInfo, "")
+            .SmbEnabled = myParameterInfo.IsSupportSmb(myDeviceInfo, "")
+            .WebDavEnabled = myParameterInfo.IsSupportWebDAV(myDeviceInfo)
+            .FaxEnabled = myParameterInfo.IsSupportFax(myDeviceInfo, "")
+            .BoxEnabled = myParameterInfo.IsSupportBox(myDeviceInfo)
+            .IfaxEnabled = myParameterInfo.IsSupportIfax(myDeviceInfo)
+            .SipFaxEnabled = myParameterInfo.IsSupportSipFax(myDeviceInfo)
+            .IPAddressFaxEnabled = myParameterInfo.IsSupportIPAddressFax(myDeviceInfo)
+        End With
+    End Sub
+
+    Private Sub ctlSendMode_Changed(ByVal SendModeType As MfpData.Device.Common.CEnumDefine.SendModeType)
         Select Case SendModeType
-            Case CEnumDefine.SendModeType.SIPFAX, CEnumDefine.SendModeType.IPFAX
+            Case CEnumDefine.SendModeType.SIPFAX, CEnumDefine.SendModeType.IPAddressFax
                 ' The model choices are unlocked only when the device supports IP address fax or
                 ' SIP fax; otherwise they keep their current state.
                 If myParameterInfo.IsSupportIPAddressFax(myDeviceInfo) OrElse myParameterInfo.IsSupportSipFax(myDeviceInfo) Then

@@ -1,4 +1,8 @@
+#If IOPPH20PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address.Parameter
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.Parameter
+#End If
 
 Namespace GUI.Setting.Address.UserControl
     ''' <summary>

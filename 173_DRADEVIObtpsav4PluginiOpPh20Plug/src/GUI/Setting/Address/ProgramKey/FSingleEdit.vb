@@ -545,10 +545,10 @@ Public Class FSingleEdit
                 '機能設定上、カラー/フルカラーは表示しない  DefaultColorMode
                 If .WhatIsMySendMode = DataObjectV34.Device.Common.CEnumDefine.SendModeType.IPAddressFax OrElse _
                        .WhatIsMySendMode = DataObjectV34.Device.Common.CEnumDefine.SendModeType.SipFax Then
-                    ' For IP-address and SIP fax, a Single target model keeps its colour settings.
+                    ' For IP-address and SIP fax, a Color target model keeps its colour settings.
                     ' Every other model is forced to Black with auto colour off. PDF is the format
                     ' in every branch.
-                    If .WhatIsMyTargetModel = DataObjectV34.Device.Common.CEnumDefine.TargetModelType.Single Then
+                    If .WhatIsMyTargetModel = DataObjectV34.Device.Common.CEnumDefine.TargetModelType.Color Then
                         .ScanConfiguration.FileFormat = "Pdf"
                     Else
                         .JobCommonConfiguration.ColorInfo.IsAutoInfo = False
@@ -854,6 +854,73 @@ Public Class FSingleEdit
         'プロファイル参照許可の文字列を作成
         Me.dispReffer()
 
+    End Sub
+
+    ''' <summary>
+    ''' Every destination page fills the editor's page area; ChengePanelSetting shows one.
+    ''' </summary>
+    Private Sub InitPanel()
+        For Each objControl As Control In New Control() {ctlNoSetting, ctlFax, ctlSmb, ctlFtp, ctlBox, ctlEmail, _
+                                                         ctlIfax, ctlGroup, ctlAbbr, ctlIpAddFax, ctlSipFax, ctlWebDav}
+            SetPanelProperty(objControl)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Shows the key's destination in the page of its send mode, the counterpart of
+    ''' GUIToObject_AddressInfo.
+    ''' </summary>
+    Private Sub ObjectToGUI_AddressInfo()
+        With myEditProgramKey.SendConfiguration.AddressInfo
+            Select Case myEditProgramKey.WhatIsMySendMode
+                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Fax
+                    ctlFax.ObjectToGUI(.FaxMode, myEditProgramKey.FaxConfiguration.FaxCommonMode)
+                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Smb
+                    ctlSmb.ObjectToGUI(.SmbMode)
+                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Ftp
+                    ctlFtp.ObjectToGUI(.FtpServerMode)
+                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Box
+                    ctlBox.ObjectToGUI(.BoxMode)
+                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Email
+                    ctlEmail.ObjectToGUI(.EmailMode, False, True, .SmimeSetting, myEditProgramKey.KeyNo, _
+                                         myOriginalProgramKey.SendConfiguration.AddressInfo.SmimeSetting, myDevDate)
+                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Ifax
+                    ctlIfax.ObjectToGUI(.IfaxMode, myEditProgramKey.FaxConfiguration.IfaxMode.Capability)
+                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.GroupAbbr
+                    ctlGroup.ObjectToGUI(myEditProgramKey.SendConfiguration.AddressInfo, myParameterInfo, myDeviceInfo, _
+                                         myEditProgramKey.WhatIsMySendGroup, myEditProgramKey.WhatIsMyTargetModel)
+                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Abbr
+                    ctlAbbr.ObjectToGUI(myEditProgramKey.SendConfiguration.AddressInfo, myParameterInfo, myDeviceInfo, _
+                                        myEditProgramKey.WhatIsMySendGroup, myEditProgramKey.WhatIsMyTargetModel)
+                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.SipFax
+                    ctlSipFax.ObjectToGUI(.SipFaxMode)
+                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.IPAddressFax
+                    ctlIpAddFax.ObjectToGUI(.IPAddressFaxMode)
+                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.WebDav
+                    ctlWebDav.ObjectToGUI(.WebDavMode)
+            End Select
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Shows the message of a failed check (its resource key) and returns to the name.
+    ''' </summary>
+    Private Sub SetFocusErrorControl(ByVal strErrorResource As String)
+        myMessageBox.ShowErrorMsg(strErrorResource, "")
+        txtName.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' Shows who may refer to the key: a level or a group, with its number.
+    ''' </summary>
+    Private Sub dispReffer()
+        With myEditProgramKey.ReferLicence
+            If .UseReferLicence = "Group" Then
+                lblReferPermissionType.Text = Library.CResource.GetResource("Referlicence_Name_Group", "", "") & " " & .ReferGroupNo
+            Else
+                lblReferPermissionType.Text = Library.CResource.GetResource("Referlicence_Name_Level", "", "") & " " & .ReferPossibleLevel
+            End If
+        End With
     End Sub
 
 #End Region

@@ -1,4 +1,10 @@
+#If IOPPH20PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV42
+#End If
 
 Namespace GUI.Setting.Address.ProgramKey.Detail
     ''' <summary>
@@ -13,8 +19,8 @@ Namespace GUI.Setting.Address.ProgramKey.Detail
         Friend WithEvents btnOK As New Button With {.Name = "btnOK", .Text = "OK", .Left = 188, .Top = 56, .Width = 88}
         Friend btnCancel As New Button With {.Name = "btnCancel", .Text = "Cancel", .Left = 284, .Top = 56, .Width = 88, .DialogResult = DialogResult.Cancel}
 
-        Public Property EditProgramKey() As DataObjectV42.Device.Address.CProgramKey
-        Public Property OriginalProgramKey() As DataObjectV42.Device.Address.CProgramKey
+        Public Property EditProgramKey() As MfpData.Device.Address.CProgramKey
+        Public Property OriginalProgramKey() As MfpData.Device.Address.CProgramKey
 
         Protected Sub New(ByVal objOwner As Form, ByVal strTitle As String)
             Me.Owner = objOwner
@@ -27,7 +33,7 @@ Namespace GUI.Setting.Address.ProgramKey.Detail
         End Sub
 
         ''' <summary>The key's switch of this kind of settings.</summary>
-        Protected MustOverride Property IsEnable(ByVal objProgramKey As DataObjectV42.Device.Address.CProgramKey) As Boolean
+        Protected MustOverride Property IsEnable(ByVal objProgramKey As MfpData.Device.Address.CProgramKey) As Boolean
 
         Private Sub FDetailSetting_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
             CFormUtility.SetControlStyle(Me, ToolTip1)
@@ -45,12 +51,12 @@ Namespace GUI.Setting.Address.ProgramKey.Detail
     Public Class FScanSetting
         Inherits FDetailSetting
 
-        Public Sub New(ByVal objOwner As Form, ByVal objParameterInfo As CParameterInfo, ByVal objDeviceInfo As DataObjectV42.CDevice)
+        Public Sub New(ByVal objOwner As Form, ByVal objParameterInfo As CParameterInfo, ByVal objDeviceInfo As MfpData.CDevice)
             MyBase.New(objOwner, CResource.GetResource("ListColumn_ScanSetting", "", ""))
             Me.Name = "FScanSetting"
         End Sub
 
-        Protected Overrides Property IsEnable(ByVal objProgramKey As DataObjectV42.Device.Address.CProgramKey) As Boolean
+        Protected Overrides Property IsEnable(ByVal objProgramKey As MfpData.Device.Address.CProgramKey) As Boolean
             Get
                 Return objProgramKey.IsEnableScanSetting
             End Get
@@ -64,12 +70,12 @@ Namespace GUI.Setting.Address.ProgramKey.Detail
     Public Class FCommunicationSetting
         Inherits FDetailSetting
 
-        Public Sub New(ByVal objOwner As Form, ByVal objParameterInfo As CParameterInfo, ByVal objDeviceInfo As DataObjectV42.CDevice)
+        Public Sub New(ByVal objOwner As Form, ByVal objParameterInfo As CParameterInfo, ByVal objDeviceInfo As MfpData.CDevice)
             MyBase.New(objOwner, CResource.GetResource("ListColumn_CommunicationSetting", "", ""))
             Me.Name = "FCommunicationSetting"
         End Sub
 
-        Protected Overrides Property IsEnable(ByVal objProgramKey As DataObjectV42.Device.Address.CProgramKey) As Boolean
+        Protected Overrides Property IsEnable(ByVal objProgramKey As MfpData.Device.Address.CProgramKey) As Boolean
             Get
                 Return objProgramKey.IsEnableCommunicationSetting
             End Get

@@ -1,4 +1,7 @@
+' Plug-ins 038, 169, 171, 172, 174, 176 and 037 compile this file too.
+#If GARTALIA Then
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Define.Objects.Defines.Parameter
+#End If
 
 Namespace Define.Objects.Address.Parameter.Abbr
     ''' <summary>The definition of an e-mail destination's address.</summary>
