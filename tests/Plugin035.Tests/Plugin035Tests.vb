@@ -151,6 +151,9 @@ Public Class Plugin035Tests
         Dim trackView As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
         Dim tracks As ListView = Find(Of ListView)(trackView, "lstTrack")
         Assert.Equal({"Office", "Lab"}, tracks.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
+        ' Nothing is edited yet: no node is marked as changed and Write is not offered.
+        Assert.DoesNotContain(Flatten(Find(Of TreeView)(view, "tvwFunction").Nodes), Function(n) n.Text.Contains("("))
+        Assert.False(Find(Of Button)(view, "btnWrite_AcsD").Enabled)
     End Sub
 
     <Fact>
@@ -187,6 +190,10 @@ Public Class Plugin035Tests
         CObj(userView).SetButtonsEnabled()
         Assert.True(edit.Enabled)
         Answering(Sub() edit.PerformClick(), Sub(f) f.Controls.Find("txtUserName", True)(0).Text = "robert")
+        ' The other user stays as loaded, the count keeps both users, and the edited one can be edited again.
+        Assert.NotEqual(users.Items(1).Text, users.Items(0).Text)
+        Assert.StartsWith("2 /", Find(Of Label)(userView, "lblUserItemCount").Text)
+        Assert.True(edit.Enabled)
         view.SetMenuEnabled()
         Answering(Sub() Assert.True(view.WriteDevice()))
 
@@ -283,19 +290,14 @@ Public Class Plugin035Tests
 
     <Fact>
     Public Sub ChangeAuthModeWizardWritesTheChosenModeFromTheProgramsAuthTemplates()
-        ' The program's auth templates (Systemdata\Template\Template.xml beside the data folder): the
-        ' first builds user authentication, the second user authentication with account tracks.
+        ' The program's auth templates (Systemdata\Template\Template.xml beside the data folder, as its
+        ' first start copies them): the first builds user authentication, the second user authentication
+        ' with account tracks.
         Dim plugin As CDenebRENNEVOPh10Plugin = NewPlugin()
         plugin.DataFolderPath = Path.Combine(m_Folder, "Data") & Path.DirectorySeparatorChar
         Directory.CreateDirectory(plugin.DataFolderPath)
-        Dim templates As PluginDefine.Template.CTemplate = PluginDefine.Template.CTemplate.CreateInstance(Path.Combine(m_Folder, "Template", "Template.xml"))
-        For Each trackType As String In {"None", "OnWithUserAuthentication"}
-            Dim template As New PluginDefine.Template.CAuthSettingTemplate
-            template.Template.AuthMode.AuthType = "Device"
-            template.Template.TrackMode.TrackType = trackType
-            templates.AuthSettingTemplateList.Add(template)
-        Next
-        templates.Save()
+        Directory.CreateDirectory(Path.Combine(m_Folder, "Template"))
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Template.xml"), Path.Combine(m_Folder, "Template", "Template.xml"))
         Dim view As FDeviceView = Open(plugin)
         Assert.Equal(CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, view.TargetDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
 
@@ -310,6 +312,8 @@ Public Class Plugin035Tests
 
         Dim reopened As FDeviceView = Open(NewPlugin())
         Assert.Equal(CAuthSetting.EAuthModeSimple_MideVan.UserAuth, reopened.TargetDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
+        ' The public user written with the new mode is the device's public user, not one more user.
+        Assert.Equal({"alice", "bob"}, UserNames(reopened))
     End Sub
 
     <Fact>

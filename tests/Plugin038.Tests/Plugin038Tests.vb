@@ -148,6 +148,9 @@ Public Class Plugin038Tests
         Dim abbrView As Form = ShowFunction(view, CGartaLiaTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
         Assert.Equal({"Sales", "Support", "Accounts"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
         Assert.Equal({"sales@example.com", "support@example.com", "accounts@example.com"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(4).Text))
+        ' Nothing is edited yet: no node is marked as changed and Write is not offered.
+        Assert.DoesNotContain(Flatten(Find(Of TreeView)(view, "tvwFunction").Nodes), Function(n) n.Text.Contains("("))
+        Assert.False(Find(Of Button)(view, "btnWrite_AcsD").Enabled)
     End Sub
 
     <Fact>

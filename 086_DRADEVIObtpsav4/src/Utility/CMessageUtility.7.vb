@@ -268,12 +268,13 @@ Partial Public Class CMessageUtility
                 newDoc.LoadXml(xmlPageNo.OuterXml)
 
                 prgPage.Index = newDoc.SelectSingleNode("//Index/text()").Value
-                ' A page with no Name text, including an empty Name element, is marked for
-                ' deletion with an empty name.
+                ' A named page is kept as loaded (Registered, which no page counts as edited). A page
+                ' with no Name text, including an empty Name element, is marked for deletion with an
+                ' empty name.
                 If Not newDoc.SelectSingleNode("//Name/text()") Is Nothing Then
                     prgPage.Name = newDoc.SelectSingleNode("//Name/text()").Value
                     prgPage.IsEntry = True
-                    prgPage.EditFlag = Common.CEnumDefine.EEditFlag.Appended
+                    prgPage.EditFlag = Common.CEnumDefine.EEditFlag.Registered
                 Else
                     prgPage.Name = ""
                     prgPage.EditFlag = Common.CEnumDefine.EEditFlag.Deleted

@@ -597,9 +597,10 @@ Namespace Address
         ''' <remarks></remarks>
         Public Function IsEntry() As Boolean
             Select Case EditFlag
-                ' NotRegistered and AddRegistered count as both Entry and Edited, so these states
-                ' overlap with IsEdited.
-                Case EEditFlag.NotRegistered, EEditFlag.AddRegistered, EEditFlag.Registered
+                ' Modified and Appended count as both Entry and Edited, so these states overlap with
+                ' IsEdited. (The states SdkLib V7.1 and plug-in 035 set: NotRegistered is an empty
+                ' number, Registered an entry as loaded.)
+                Case EEditFlag.Modified, EEditFlag.Appended, EEditFlag.Registered
                     Return True
                 Case Else
                     Return False
@@ -613,7 +614,7 @@ Namespace Address
         ''' <remarks></remarks>
         Public Function IsEdited() As Boolean
             Select Case EditFlag
-                Case EEditFlag.NotRegistered, EEditFlag.AddRegistered, EEditFlag.AddEdited
+                Case EEditFlag.Modified, EEditFlag.Appended, EEditFlag.Deleted
                     Return True
                 Case Else
                     Return False
@@ -627,7 +628,7 @@ Namespace Address
         ''' <remarks></remarks>
         Public Function IsError() As Boolean
             Select Case EditFlag
-                Case EEditFlag.FirstError, EEditFlag.AutoError
+                Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
                     Return True
                 Case Else
                     Return False

@@ -395,10 +395,11 @@ Namespace Address
         ''' </summary>
         ''' <returns>登録されている場合はTrue、そうでない場合False</returns>
         Public Function IsEntry() As Boolean
-            ' NotRegistered counts as an entry along with Regist and Registered. Remove and the
-            ' failed states do not.
+            ' Modified counts as an entry along with Appended and Registered. Deleted and the
+            ' error states do not. (The states SdkLib V7.1 and plug-in 035 set: NotRegistered is
+            ' an empty number.)
             Select Case Me.myEditFlag
-                Case EEditFlag.NotRegistered, EEditFlag.Regist, EEditFlag.Registered
+                Case EEditFlag.Modified, EEditFlag.Appended, EEditFlag.Registered
                     Return True
                 Case Else
                     Return False
@@ -410,10 +411,10 @@ Namespace Address
         ''' </summary>
         ''' <returns>編集されていた場合はTrue、そうでない場合False</returns>
         Public Function IsEdited() As Boolean
-            ' NotRegistered counts as edited, so a single new group makes the collection's
-            ' IsEdited True. Registered and the failed states do not count.
+            ' Appended counts as edited, so a single new group makes the collection's
+            ' IsEdited True. Registered and the error states do not count.
             Select Case Me.myEditFlag
-                Case EEditFlag.NotRegistered, EEditFlag.Regist, EEditFlag.Remove
+                Case EEditFlag.Modified, EEditFlag.Appended, EEditFlag.Deleted
                     Return True
                 Case Else
                     Return False
@@ -424,9 +425,9 @@ Namespace Address
         ''' </summary>
         ''' <returns>エラーの場合はTrue,そうでない場合False</returns>
         Public Function IsError() As Boolean
-            ' RemoveFailed counts as an error as well as RegistFailed.
+            ' OnErrorDuplicate counts as an error as well as OnError.
             Select Case Me.myEditFlag
-                Case EEditFlag.RegistFailed, EEditFlag.RemoveFailed
+                Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
                     Return True
                 Case Else
                     Return False

@@ -394,11 +394,11 @@ Namespace Address
         ''' </summary>
         ''' <returns>登録されている場合True、登録されていない場合False</returns>
         Public Function IsEntry() As Boolean
-            ' A newly constructed key has NotRegistered, which counts here, so a new key counts as
-            ' an entry until its flag moves to a state not listed.
+            ' A newly constructed key has NotRegistered (an empty key, as SdkLib V7.1 and plug-in
+            ' 035 read it), which does not count here.
             Select Case Me.myEditFlag
-                Case EEditFlag.NotRegistered, _
-                EEditFlag.Edited, _
+                Case EEditFlag.Modified, _
+                EEditFlag.Appended, _
                 EEditFlag.Registered
                     Return True
                 Case Else
@@ -411,10 +411,10 @@ Namespace Address
         ''' </summary>
         ''' <returns>編集されている場合True、編集されていない場合False</returns>
         Public Function IsEdited() As Boolean
-            ' Registered counts as an entry but not as edited; EditEnableScanSetting counts as
-            ' edited but not as an entry.
+            ' Registered counts as an entry but not as edited; Deleted counts as edited but not as
+            ' an entry.
             Select Case Me.myEditFlag
-                Case EEditFlag.NotRegistered, EEditFlag.Edited, EEditFlag.EditEnableScanSetting
+                Case EEditFlag.Modified, EEditFlag.Appended, EEditFlag.Deleted
                     Return True
                 Case Else
                     Return False
@@ -426,9 +426,9 @@ Namespace Address
         ''' </summary>
         ''' <returns>エラーの状態の場合True、エラーの状態ではない場合False</returns>
         Public Function IsError() As Boolean
-            ' Deletes and NewDelete are the only error states, and neither counts as an entry.
+            ' OnError and OnErrorDuplicate are the only error states, and neither counts as an entry.
             Select Case Me.myEditFlag
-                Case EEditFlag.Deletes, EEditFlag.NewDelete
+                Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
                     Return True
                 Case Else
                     Return False

@@ -175,10 +175,10 @@ Namespace UserAuth
         ''' </remarks>
         Public Function IsEntry() As Boolean
 
-            ' NoChange counts as an entry but not as edited. NotRegistered and the error states
-            ' are never entries.
+            ' NoChange and Registered (a track as SdkLib V7.1 loads it) count as entries but not as
+            ' edited. NotRegistered and the error states are never entries.
             Select Case Me.myEditFlag
-                Case EEditFlag.Registered, EEditFlag.Modified, EEditFlag.Deleted, EEditFlag.NoChange
+                Case EEditFlag.Appended, EEditFlag.Modified, EEditFlag.Deleted, EEditFlag.NoChange, EEditFlag.Registered
                     Return True
                 Case Else
                     Return False
@@ -200,7 +200,7 @@ Namespace UserAuth
 
             Select Case Me.myEditFlag
                 ' Deleted counts as edited, so a pending deletion still makes the entry edited.
-                Case EEditFlag.Registered, EEditFlag.Modified, EEditFlag.Deleted
+                Case EEditFlag.Appended, EEditFlag.Modified, EEditFlag.Deleted
                     Return True
                 Case Else
                     Return False
@@ -221,7 +221,7 @@ Namespace UserAuth
         Public Function IsError() As Boolean
 
             Select Case Me.myEditFlag
-                Case EEditFlag.ErrorRegist, EEditFlag.ErrorModify
+                Case EEditFlag.ErrorRegist, EEditFlag.ErrorModify, EEditFlag.OnError, EEditFlag.OnErrorDuplicate
                     Return True
                 Case Else
                     Return False

@@ -190,12 +190,15 @@ Namespace UserAuth
 
             Select Case Me.myEditFlag
                 ' NotEdited and Registered (a user as SdkLib V7.1 loads it) count as entries but
-                ' not as edited; IsEdited lists the same flags without them.
+                ' not as edited; IsEdited lists the same flags without them. Appended and Modified
+                ' are the states plug-in 035's users page gives a new and a changed user.
                 Case Device.Common.CEnumDefine.EEditFlag.Entry, _
                     Device.Common.CEnumDefine.EEditFlag.Entried, _
                     Device.Common.CEnumDefine.EEditFlag.Edited, _
                     Device.Common.CEnumDefine.EEditFlag.NotEdited, _
-                    Device.Common.CEnumDefine.EEditFlag.Registered
+                    Device.Common.CEnumDefine.EEditFlag.Registered, _
+                    Device.Common.CEnumDefine.EEditFlag.Appended, _
+                    Device.Common.CEnumDefine.EEditFlag.Modified
                     Return True
                 Case Else
                     Return False
@@ -212,7 +215,9 @@ Namespace UserAuth
             Select Case Me.myEditFlag
                 Case Device.Common.CEnumDefine.EEditFlag.Entry, _
                     Device.Common.CEnumDefine.EEditFlag.Entried, _
-                    Device.Common.CEnumDefine.EEditFlag.Edited
+                    Device.Common.CEnumDefine.EEditFlag.Edited, _
+                    Device.Common.CEnumDefine.EEditFlag.Appended, _
+                    Device.Common.CEnumDefine.EEditFlag.Modified
                     Return True
                 Case Else
                     Return False
@@ -229,7 +234,9 @@ Namespace UserAuth
             Select Case Me.myEditFlag
 
                 Case Device.Common.CEnumDefine.EEditFlag.Err_Entry, _
-                    Device.Common.CEnumDefine.EEditFlag.Err_NotEntry
+                    Device.Common.CEnumDefine.EEditFlag.Err_NotEntry, _
+                    Device.Common.CEnumDefine.EEditFlag.OnError, _
+                    Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return True
 
                 Case Else
