@@ -276,6 +276,37 @@ Public Class Plugin172Tests
     End Sub
 
     <Fact>
+    Public Sub ProgramKeyMadeOnThePageThroughItsEditorIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim keyView As Form = ShowFunction(view, CiOpPh10PluginTypes.FunctionTreeNodeType.AddressProgramType, "MfpProgramKeySetting")
+        ' The user clicks the first (free) key: its mouse-up turns the page's buttons on.
+        Dim keys As ListView = Find(Of ListView)(keyView, "lstProgramKey")
+        keys.Items(0).Selected = True
+        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(keys, {New MouseEventArgs(MouseButtons.Left, 1, 4, 4, 0)})
+        ' A free key: its send mode first (SMB), then its editor, where the user names it and gives its folder.
+        Dim asked As List(Of String) = Answering(Sub() Find(Of Button)(keyView, "btnEdit_AcsD").PerformClick(),
+                                                 Sub(dialog)
+                                                     If dialog.Name = "FSelectMode" Then
+                                                         Find(Of RadioButton)(dialog, "rdoSmb_Acs").Checked = True
+                                                     Else
+                                                         Find(Of GUI.UserComponent.PsaInputText)(dialog, "txtName").Text = "PC share"
+                                                         Dim page As GUI.Setting.Address.UserControl.UCtlSmb = Find(Of GUI.Setting.Address.UserControl.UCtlSmb)(dialog, "ctlSmb")
+                                                         Find(Of GUI.UserComponent.PsaInputText)(page, "txtHost").Text = "pc01"
+                                                         Find(Of GUI.UserComponent.PsaInputText)(page, "txtFolder").Text = "scans"
+                                                     End If
+                                                 End Sub)
+        Assert.Equal({"FSelectMode", "FSingleEdit"}, asked)
+        Assert.Equal("Add", keys.Items(0).SubItems(0).Text)
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Dim key As CProgramKey = reopened.TargetDevice.DeviceData.Address.ProgramKeyCollection(0)
+        Assert.Equal("PC share", key.Name)
+        Assert.Equal("Smb", key.SendConfiguration.AddressInfo.SendMode)
+        Assert.Equal("scans", key.SendConfiguration.AddressInfo.SmbMode.Folder)
+    End Sub
+
+    <Fact>
     Public Sub LocalFileSavedAndOpenedAgainGivesTheSameData()
         Dim plugin As CiOpPh10Plugin = NewPlugin()
         Dim view As FDeviceView = Open(plugin)

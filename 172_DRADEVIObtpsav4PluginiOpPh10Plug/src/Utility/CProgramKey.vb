@@ -204,13 +204,13 @@ Namespace Utility
             intEmptyCount = 0
             intErrorCount = 0
 
-            ' Only Appended and Modified count as entries (an imported key is Appended too). Every other flag, including
+            ' Only Appended, Modified and Registered (a key read from the device) count as entries. Every other flag, including
             ' OnError, NotRegistered and Deleted, falls into the empty count. For example, 100 slots
             ' with 3 Appended, 2 Modified and 1 OnError give 5 entries and 95 empty.
             For Each objProgramKey As DataObjectV40.Device.Address.CProgramKey In objProgramKeyCollection
                 With objProgramKey
                     Select Case .EditFlag
-                        Case EEditFlag.Appended, EEditFlag.Modified, EEditFlag.Appended
+                        Case EEditFlag.Appended, EEditFlag.Modified, EEditFlag.Registered
                             ' Entry数カウント
                             intEntryCount += 1
                     End Select

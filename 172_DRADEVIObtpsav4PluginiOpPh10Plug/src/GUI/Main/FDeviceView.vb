@@ -199,7 +199,8 @@ Namespace GUI.Main
                      CiOpPh10PluginTypes.FunctionTreeNodeType.AuthUserType, _
                      CiOpPh10PluginTypes.FunctionTreeNodeType.AddressRootType, _
                      CiOpPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, _
-                     CiOpPh10PluginTypes.FunctionTreeNodeType.AddressGroupType
+                     CiOpPh10PluginTypes.FunctionTreeNodeType.AddressGroupType, _
+                     CiOpPh10PluginTypes.FunctionTreeNodeType.AddressProgramType
                     Return True
             End Select
             Return False
@@ -221,6 +222,8 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpAbbrSetting(info, device, m_ParameterInfo)
                 Case CiOpPh10PluginTypes.FunctionTreeNodeType.AddressGroupType
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
+                Case CiOpPh10PluginTypes.FunctionTreeNodeType.AddressProgramType
+                    Return New MdiChild.AddressSetting.MfpProgramKeySetting(info, device, m_ParameterInfo)
             End Select
             Return Nothing
         End Function

@@ -5,6 +5,8 @@ Imports System.Windows.Forms
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
 #ElseIf IOPPH20PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+#ElseIf IOPPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 #End If

@@ -9,6 +9,10 @@ Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Define.Objects.Defines.Parameter.CDef
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define.Objects.Defines.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define.Objects.Defines.Parameter.CDefineItem
+#ElseIf IOPPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Define.Objects.Defines.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Define.Objects.Defines.Parameter.CDefineItem
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Define.Objects.Defines.Parameter
@@ -34,7 +38,7 @@ Namespace GUI.UserComponent
 
     End Sub
 
-#If Not GARTALIA AndAlso Not IOPPH20PLUGIN Then
+#If Not GARTALIA AndAlso Not IOPPH20PLUGIN AndAlso Not IOPPH10PLUGIN Then
         '
         ' Display necessary satus
         '

@@ -38,7 +38,7 @@ Partial Class MfpProgramKeySetting
     Friend WithEvents btnEdit_AcsD As System.Windows.Forms.Button
     Friend WithEvents pnlList As System.Windows.Forms.Panel
     Friend WithEvents lstProgramKey As System.Windows.Forms.ListView
-    Friend WithEvents ctlIconList As DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting.Address.UserControl.UCtlIconListAddress
+    Friend WithEvents ctlIconList As GUI.Setting.Address.UserControl.UCtlIconListAddress
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
@@ -66,7 +66,7 @@ Partial Class MfpProgramKeySetting
         Me.lstProgramKey = New System.Windows.Forms.ListView()
         Me.lblProgramItemCount = New System.Windows.Forms.Label()
         Me.lblTitle = New System.Windows.Forms.Label()
-        Me.ctlIconList = New DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting.Address.UserControl.UCtlIconListAddress()
+        Me.ctlIconList = New GUI.Setting.Address.UserControl.UCtlIconListAddress()
         Me.pnlButton.SuspendLayout()
         Me.pnlTitle.SuspendLayout()
         Me.pnlList.SuspendLayout()

@@ -1,8 +1,17 @@
 Imports System.Math
-
-Imports DRADEVIO.bt.psa.v4.DataObjectV34.CDevice
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
-
+#If IOPPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV40.CDevice
+Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.Setting.Address.ProgramKey
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.Common
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.MdiChild.AddressSetting
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.Setting.Address.UserControl
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
+#Else
+Imports DRADEVIO.bt.psa.v4.DataObjectV34.CDevice
 Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address
 Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting.Address.ProgramKey
@@ -10,6 +19,8 @@ Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Common
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.MdiChild.AddressSetting
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting.Address.UserControl
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
+#End If
 
 Namespace GUI.MdiChild.AddressSetting
 Public Class MfpProgramKeySetting
@@ -42,7 +53,7 @@ Public Class MfpProgramKeySetting
 #Region "フォームの制御処理"
 
     Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo,
-                   ByVal _DeviceInfo As DataObjectV34.CDevice, ByVal _ParameterInfo As CParameterInfo)
+                   ByVal _DeviceInfo As MfpData.CDevice, ByVal _ParameterInfo As CParameterInfo)
         MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)
 
         '

@@ -1,5 +1,7 @@
 #If IOPPH20PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+#ElseIf IOPPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
 #End If

@@ -5,6 +5,13 @@ Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.UserComponent
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device
+#ElseIf IOPPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.UserComponent
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.Setting
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
+Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device
 #Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address
 Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter

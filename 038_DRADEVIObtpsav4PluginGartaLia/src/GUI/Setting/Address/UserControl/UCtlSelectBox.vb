@@ -3,6 +3,11 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.UserComponent
 Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define.Objects.Address.CAbbr
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
+#ElseIf IOPPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Define.Objects.Address.CAbbr
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
 #Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.UserComponent

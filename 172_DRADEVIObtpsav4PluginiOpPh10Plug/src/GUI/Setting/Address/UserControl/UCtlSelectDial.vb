@@ -170,13 +170,9 @@ Namespace GUI.Setting.Address.UserControl
                     Case DataObjectV40.Device.Common.CEnumDefine.SendModeType.Email _
                       , DataObjectV40.Device.Common.CEnumDefine.SendModeType.Smb _
                       , DataObjectV40.Device.Common.CEnumDefine.SendModeType.Ftp _
-                      , DataObjectV40.Device.Common.CEnumDefine.SendModeType.Ftps _
-                      , DataObjectV40.Device.Common.CEnumDefine.SendModeType.SDCard _
-                      , DataObjectV40.Device.Common.CEnumDefine.SendModeType.UserBox _
-                      , DataObjectV40.Device.Common.CEnumDefine.SendModeType.ExternalMemory _
-                      , DataObjectV40.Device.Common.CEnumDefine.SendModeType.GroupCan
+                      , DataObjectV40.Device.Common.CEnumDefine.SendModeType.Box
                         Return True
-                    Case DataObjectV40.Device.Common.CEnumDefine.SendModeType.IpFax
+                    Case DataObjectV40.Device.Common.CEnumDefine.SendModeType.IPAddressFax
                         If Me.myParameterInfo.IsSupportIPAddressFax(Me.myDeviceInfo) = True Then
                             Return True
                         Else

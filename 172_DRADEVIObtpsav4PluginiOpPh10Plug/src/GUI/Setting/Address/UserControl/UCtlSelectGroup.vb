@@ -89,7 +89,7 @@ Public Class UCtlSelectGroup
     '　　戻値: none
     '/////////////////////////////////////////////////////////////////////////////////
     Public Sub ObjectToGUI(ByVal objAddressInfo As CAddressInfo, _
-                           ByVal objParameterInfo As iOpPh10Plugin.CParameterInfo, _
+                           ByVal objParameterInfo As iOpPh10Plugin.GUI.CParameterInfo, _
                            ByVal objDeviceInfo As CDevice, _
                            ByVal enmSendGroupType As CEnumDefine.SendGroupType, _
                            ByVal enmTargetModelType As CEnumDefine.TargetModelType)

@@ -1,3 +1,9 @@
+#If IOPPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
+#Else
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
+#End If
+
 Namespace GUI.Setting.Address.ProgramKey
 ''' <summary>
 ''' Edits one program key in place through myEditProgramKey. EditProgramKey and OriginalProgramKey
@@ -8,10 +14,10 @@ Public Class FSingleEdit
 
 #Region "フィールド"
     Private myParameterInfo As CParameterInfo
-    Private myDeviceInfo As DataObjectV34.CDevice
+    Private myDeviceInfo As MfpData.CDevice
 
-    Private myEditProgramKey As DataObjectV34.Device.Address.CProgramKey
-    Private myOriginalProgramKey As DataObjectV34.Device.Address.CProgramKey
+    Private myEditProgramKey As MfpData.Device.Address.CProgramKey
+    Private myOriginalProgramKey As MfpData.Device.Address.CProgramKey
 
     Private mySendModeList() As String
 
@@ -37,7 +43,7 @@ Public Class FSingleEdit
     ''' </summary>
     ''' <param name="_ParameterInfo">親画面から参照する値</param>
     ''' <remarks></remarks>
-    Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV34.CDevice)
+    Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As MfpData.CDevice)
         MyBase.New()
 
         ' この呼び出しは、Windows フォーム デザイナで必要です。
@@ -52,11 +58,11 @@ Public Class FSingleEdit
 #End Region
 
 #Region "プロパティ"
-    Public Property EditProgramKey() As DataObjectV34.Device.Address.CProgramKey
+    Public Property EditProgramKey() As MfpData.Device.Address.CProgramKey
         Get
             Return myEditProgramKey
         End Get
-        Set(ByVal value As DataObjectV34.Device.Address.CProgramKey)
+        Set(ByVal value As MfpData.Device.Address.CProgramKey)
             myEditProgramKey = value
         End Set
     End Property
@@ -64,8 +70,8 @@ Public Class FSingleEdit
     ''' <summary>
     ''' This key is used only as the source of the copies handed to the detail dialogs.
     ''' </summary>
-    Public WriteOnly Property OriginalProgramKey() As DataObjectV34.Device.Address.CProgramKey
-        Set(ByVal value As DataObjectV34.Device.Address.CProgramKey)
+    Public WriteOnly Property OriginalProgramKey() As MfpData.Device.Address.CProgramKey
+        Set(ByVal value As MfpData.Device.Address.CProgramKey)
             myOriginalProgramKey = value
         End Set
     End Property
@@ -85,7 +91,7 @@ Public Class FSingleEdit
     ''' 初期化処理
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub myInit(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV34.CDevice)
+    Private Sub myInit(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As MfpData.CDevice)
         myParameterInfo = _ParameterInfo
         myDeviceInfo = _DeviceInfo
         myMessageBox = New Library.CMessageBox(myParameterInfo.MessageBoxTitle)
@@ -187,7 +193,7 @@ Public Class FSingleEdit
             ObjectToGUI_AddressInfo()
 
             ' Fax送信の場合は通信設定を使用にする
-            If .WhatIsMySendMode = DataObjectV34.Device.Common.CEnumDefine.SendModeType.Fax Then
+            If .WhatIsMySendMode = MfpData.Device.Common.CEnumDefine.SendModeType.Fax Then
                 ' This runs before ObjectToGUI_CommunicationSetting so that a fax entry always
                 ' shows On. CStr(True) is "True", so the value stored is "true".
                 .EnableCommunicationSetting = CStr(True).ToLower
@@ -218,7 +224,7 @@ Public Class FSingleEdit
         '日付があるジョブ、画面表示時点が過去になっている場合はユーザからいつでも実行可能とするが
         '変更時の登録可能チェックは機器設定を行う。
         '過去と判定するには機器設定の日付を参照する必要があるため、ここで判定する
-        Dim DeviceTime As DataObjectV34.Device.Common.CCommonTime = myDeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.DateTimeSetting.ComDateTime
+        Dim DeviceTime As MfpData.Device.Common.CCommonTime = myDeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.DateTimeSetting.ComDateTime
         ' IsNothing is tested first, and OrElse stops there, so Length is never read on a missing
         ' year. With no device year the local current time is used; otherwise the time is midnight
         ' of the device date.
@@ -294,7 +300,7 @@ Public Class FSingleEdit
     ''' </summary>
     ''' <param name="objProgramKey">登録する設定値</param>
     ''' <remarks></remarks>
-    Private Sub GUIToObject(ByRef objProgramKey As DataObjectV34.Device.Address.CProgramKey)
+    Private Sub GUIToObject(ByRef objProgramKey As MfpData.Device.Address.CProgramKey)
 
         ' SendGroup and SendMode are not read from controls. They come from the edit key and from
         ' mySendMode, which ChengePanelSetting keeps current.
@@ -314,7 +320,7 @@ Public Class FSingleEdit
     ''' <param name="strSendGroup">送信種別</param>
     ''' <param name="strSendMode">送信モード</param>
     ''' <remarks></remarks>
-    Private Sub GUIToObject_Header(ByRef objProgramKey As DataObjectV34.Device.Address.CProgramKey, ByVal strName As String, ByVal strSendGroup As String, ByVal strSendMode As String)
+    Private Sub GUIToObject_Header(ByRef objProgramKey As MfpData.Device.Address.CProgramKey, ByVal strName As String, ByVal strSendGroup As String, ByVal strSendMode As String)
 
         With objProgramKey
             .Name = strName
@@ -329,7 +335,7 @@ Public Class FSingleEdit
     ''' </summary>
     ''' <param name="objProgramKey">登録する設定値</param>
     ''' <remarks></remarks>
-    Private Sub GUIToObject_AddressInfo(ByRef objProgramKey As DataObjectV34.Device.Address.CProgramKey)
+    Private Sub GUIToObject_AddressInfo(ByRef objProgramKey As MfpData.Device.Address.CProgramKey)
 
         Dim blnSmimeSetting As Boolean
 
@@ -338,20 +344,20 @@ Public Class FSingleEdit
             ' Only the control for the current mode writes back. Data for other modes stays on the
             ' key as it was, and "None" or an empty mode writes nothing.
             Select Case .WhatIsMySendMode
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Fax
+                Case MfpData.Device.Common.CEnumDefine.SendModeType.Fax
                     ctlFax.GUIToObject(.SendConfiguration.AddressInfo.FaxMode, _
                                        .FaxConfiguration.FaxCommonMode)
 
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Smb
+                Case MfpData.Device.Common.CEnumDefine.SendModeType.Smb
                     ctlSmb.GUIToObject(.SendConfiguration.AddressInfo.SmbMode)
 
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Ftp
+                Case MfpData.Device.Common.CEnumDefine.SendModeType.Ftp
                     ctlFtp.GUIToObject(.SendConfiguration.AddressInfo.FtpServerMode)
 
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Box
+                Case MfpData.Device.Common.CEnumDefine.SendModeType.Box
                     ctlBox.GUIToObject(.SendConfiguration.AddressInfo.BoxMode)
 
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Email
+                Case MfpData.Device.Common.CEnumDefine.SendModeType.Email
                     ' The flag is cleared before the call because the control sets it. Its result
                     ' is stored as "Exist" or "NoExist".
                     blnSmimeSetting = False
@@ -365,23 +371,23 @@ Public Class FSingleEdit
                         .SendConfiguration.AddressInfo.SmimeData = "NoExist"
                     End If
 
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Ifax
+                Case MfpData.Device.Common.CEnumDefine.SendModeType.Ifax
                     ctlIfax.GUIToObject(.SendConfiguration.AddressInfo.IfaxMode, _
                         .FaxConfiguration.IfaxMode.Capability)
 
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.GroupAbbr
+                Case MfpData.Device.Common.CEnumDefine.SendModeType.GroupAbbr
                     ctlGroup.GUIToObject(.SendConfiguration.AddressInfo.GroupAbbrNo)
 
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Abbr
+                Case MfpData.Device.Common.CEnumDefine.SendModeType.Abbr
                     ctlAbbr.GUIToObject(.SendConfiguration.AddressInfo)
 
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.SipFax
+                Case MfpData.Device.Common.CEnumDefine.SendModeType.SipFax
                     ctlSipFax.GUIToObject(.SendConfiguration.AddressInfo.SipFaxMode)
 
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.IPAddressFax
+                Case MfpData.Device.Common.CEnumDefine.SendModeType.IPAddressFax
                     ctlIpAddFax.GUIToObject(.SendConfiguration.AddressInfo.IPAddressFaxMode)
 
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.WebDav
+                Case MfpData.Device.Common.CEnumDefine.SendModeType.WebDav
                     ctlWebDav.GUIToObject(.SendConfiguration.AddressInfo.WebDavMode)
             End Select
         End With
@@ -522,8 +528,8 @@ Public Class FSingleEdit
     ''' <param name="objEditProgramKey"></param>
     ''' <param name="objOriginalProgramKey"></param>
     ''' <remarks></remarks>
-    Private Sub DefaultSetting(ByVal objEditProgramKey As DataObjectV34.Device.Address.CProgramKey, _
-                               ByVal objOriginalProgramKey As DataObjectV34.Device.Address.CProgramKey)
+    Private Sub DefaultSetting(ByVal objEditProgramKey As MfpData.Device.Address.CProgramKey, _
+                               ByVal objOriginalProgramKey As MfpData.Device.Address.CProgramKey)
 
         ' Defaults apply only to a key that is not yet an entry and has never used scan settings.
         ' Otherwise the values already on the key are kept.
@@ -543,12 +549,12 @@ Public Class FSingleEdit
                 .ScanConfiguration.OriginalSize.Dimension.Y = "30"
 
                 '機能設定上、カラー/フルカラーは表示しない  DefaultColorMode
-                If .WhatIsMySendMode = DataObjectV34.Device.Common.CEnumDefine.SendModeType.IPAddressFax OrElse _
-                       .WhatIsMySendMode = DataObjectV34.Device.Common.CEnumDefine.SendModeType.SipFax Then
+                If .WhatIsMySendMode = MfpData.Device.Common.CEnumDefine.SendModeType.IPAddressFax OrElse _
+                       .WhatIsMySendMode = MfpData.Device.Common.CEnumDefine.SendModeType.SipFax Then
                     ' For IP-address and SIP fax, a Color target model keeps its colour settings.
                     ' Every other model is forced to Black with auto colour off. PDF is the format
                     ' in every branch.
-                    If .WhatIsMyTargetModel = DataObjectV34.Device.Common.CEnumDefine.TargetModelType.Color Then
+                    If .WhatIsMyTargetModel = MfpData.Device.Common.CEnumDefine.TargetModelType.Color Then
                         .ScanConfiguration.FileFormat = "Pdf"
                     Else
                         .JobCommonConfiguration.ColorInfo.IsAutoInfo = False
@@ -655,8 +661,8 @@ Public Class FSingleEdit
 
         ' Both copies leave myEditProgramKey unchanged. The edited copy is compared with defaults
         ' that carry over only the send group and send mode, so the name is never compared.
-        Dim objEditProgramKey As DataObjectV34.Device.Address.CProgramKey = myEditProgramKey.Copy
-        Dim objDefaultProgramKey As DataObjectV34.Device.Address.CProgramKey = myEditProgramKey.Copy
+        Dim objEditProgramKey As MfpData.Device.Address.CProgramKey = myEditProgramKey.Copy
+        Dim objDefaultProgramKey As MfpData.Device.Address.CProgramKey = myEditProgramKey.Copy
 
         GUIToObject_Header(objEditProgramKey, txtName.Text, strSendGroup, strSendMode)
         GUIToObject_AddressInfo(objEditProgramKey)
@@ -831,7 +837,7 @@ Public Class FSingleEdit
     ''' </summary>
     ''' <param name="objProgramKey">登録する設定値</param>
     ''' <remarks></remarks>
-    Private Sub GUIToObject_ReferLicence(ByRef objProgramKey As DataObjectV34.Device.Address.CProgramKey)
+    Private Sub GUIToObject_ReferLicence(ByRef objProgramKey As MfpData.Device.Address.CProgramKey)
         ' The value comes from myEditProgramKey, not from a control, so it is whatever
         ' btnReferenceSet last stored.
         objProgramKey.ReferLicence = myEditProgramKey.ReferLicence.Copy
@@ -842,7 +848,7 @@ Public Class FSingleEdit
     ''' </summary>
     ''' <param name="objProgramKey"></param>
     ''' <remarks></remarks>
-    Private Sub ObjectToGUI_ReferLicence(ByRef objProgramKey As DataObjectV34.Device.Address.CProgramKey)
+    Private Sub ObjectToGUI_ReferLicence(ByRef objProgramKey As MfpData.Device.Address.CProgramKey)
         Dim strSendMode As String = ""
 
         'プロファイル参照許可未設定の場合
@@ -873,30 +879,30 @@ Public Class FSingleEdit
     Private Sub ObjectToGUI_AddressInfo()
         With myEditProgramKey.SendConfiguration.AddressInfo
             Select Case myEditProgramKey.WhatIsMySendMode
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Fax
+                Case MfpData.Device.Common.CEnumDefine.SendModeType.Fax
                     ctlFax.ObjectToGUI(.FaxMode, myEditProgramKey.FaxConfiguration.FaxCommonMode)
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Smb
+                Case MfpData.Device.Common.CEnumDefine.SendModeType.Smb
                     ctlSmb.ObjectToGUI(.SmbMode)
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Ftp
+                Case MfpData.Device.Common.CEnumDefine.SendModeType.Ftp
                     ctlFtp.ObjectToGUI(.FtpServerMode)
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Box
+                Case MfpData.Device.Common.CEnumDefine.SendModeType.Box
                     ctlBox.ObjectToGUI(.BoxMode)
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Email
+                Case MfpData.Device.Common.CEnumDefine.SendModeType.Email
                     ctlEmail.ObjectToGUI(.EmailMode, False, True, .SmimeSetting, myEditProgramKey.KeyNo, _
                                          myOriginalProgramKey.SendConfiguration.AddressInfo.SmimeSetting, myDevDate)
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Ifax
+                Case MfpData.Device.Common.CEnumDefine.SendModeType.Ifax
                     ctlIfax.ObjectToGUI(.IfaxMode, myEditProgramKey.FaxConfiguration.IfaxMode.Capability)
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.GroupAbbr
+                Case MfpData.Device.Common.CEnumDefine.SendModeType.GroupAbbr
                     ctlGroup.ObjectToGUI(myEditProgramKey.SendConfiguration.AddressInfo, myParameterInfo, myDeviceInfo, _
                                          myEditProgramKey.WhatIsMySendGroup, myEditProgramKey.WhatIsMyTargetModel)
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Abbr
+                Case MfpData.Device.Common.CEnumDefine.SendModeType.Abbr
                     ctlAbbr.ObjectToGUI(myEditProgramKey.SendConfiguration.AddressInfo, myParameterInfo, myDeviceInfo, _
                                         myEditProgramKey.WhatIsMySendGroup, myEditProgramKey.WhatIsMyTargetModel)
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.SipFax
+                Case MfpData.Device.Common.CEnumDefine.SendModeType.SipFax
                     ctlSipFax.ObjectToGUI(.SipFaxMode)
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.IPAddressFax
+                Case MfpData.Device.Common.CEnumDefine.SendModeType.IPAddressFax
                     ctlIpAddFax.ObjectToGUI(.IPAddressFaxMode)
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.WebDav
+                Case MfpData.Device.Common.CEnumDefine.SendModeType.WebDav
                     ctlWebDav.ObjectToGUI(.WebDavMode)
             End Select
         End With

@@ -1,4 +1,8 @@
+#If IOPPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine
+#End If
 
 Namespace GUI.Setting.Address.UserControl
 ''' <summary>
