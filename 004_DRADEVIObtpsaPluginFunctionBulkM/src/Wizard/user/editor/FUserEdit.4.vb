@@ -1006,14 +1006,15 @@ Partial Public Class FUserEdit
             End If
 
             Dim bio As CBiometricPlugin = New CBiometricPlugin
-            If bio.IsInstalled() = True Then
+            ' the enrolment dialog (095) is installed in the program's runtime folder
+            If System.IO.File.Exists(getDLLPath()) Then
                 Me.btnBioRead101_Acs.Enabled = True
             Else
                 Me.btnBioRead101_Acs.Enabled = False
             End If
             Dim bio2 As CBiometricPlugin2 = New CBiometricPlugin2
 
-            If bio2.IsInstalled() = True Then
+            If System.IO.File.Exists(getDLLPath2()) Then
                 Me.btnBioRead102_Acs.Enabled = True
             Else
                 Me.btnBioRead102_Acs.Enabled = False

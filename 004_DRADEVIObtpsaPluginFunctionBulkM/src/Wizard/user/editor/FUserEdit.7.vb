@@ -268,7 +268,6 @@ Namespace Wizard.user.editor
 #Region "Click Events"
 
     Private Sub btnBioRead101_Acs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBioRead101_Acs.Click
-      Dim Bio101 As Bt.Library.UserAuth.CBiometricPlugin = New Bt.Library.UserAuth.CBiometricPlugin()
       Dim ht As New Hashtable()
       Dim cmpList As New Specialized.StringCollection()
 
@@ -289,15 +288,14 @@ Namespace Wizard.user.editor
       ht.Item("Result") = False
       ht.Item("CpuType") = 0
       ht.Item("IV") = ""
-      Bio101.AuthData = ht
 
       ' The status label and delete button change whenever the dialog returns true, before Result
       ' is looked at.
-      If Bio101.ShowDialog(Me) Then
+      If showJoumonForm(LoadJoumonForm(), ht) Then
         Me.lblBioStatus101.Text = CResourceUtility.getResource("EditStatus_MODIFY")
         Me.btnDeleteBio101.Enabled = True
 
-        Dim res As Hashtable = Bio101.AuthData
+        Dim res As Hashtable = ht
 
         Dim myResult As Boolean = Convert.ToBoolean(res.Item("Result"))
 
@@ -331,7 +329,6 @@ Namespace Wizard.user.editor
     End Sub
 
     Private Sub btnBioRead102_Acs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBioRead102_Acs.Click
-      Dim Bio102 As Bt.Library.UserAuth.CBiometricPlugin2 = New Bt.Library.UserAuth.CBiometricPlugin2()
       Dim ht As New Hashtable()
       Dim cmpList As New Specialized.StringCollection()
 
@@ -349,13 +346,12 @@ Namespace Wizard.user.editor
       ht.Item("Result") = False
       ht.Item("CpuType") = 0
       ht.Item("IV") = ""
-      Bio102.AuthData = ht
 
-      If Bio102.ShowDialog(Me) Then
+      If showJoumonForm(LoadJoumonForm2(), ht) Then
         Me.lblBioStatus102.Text = CResourceUtility.getResource("EditStatus_MODIFY")
         Me.btnDeleteBio102.Enabled = True
 
-        Dim res As Hashtable = Bio102.AuthData
+        Dim res As Hashtable = ht
 
         Dim myResult As Boolean = Convert.ToBoolean(res.Item("Result"))
 
@@ -441,6 +437,22 @@ Namespace Wizard.user.editor
         asm = Nothing
       End Try
 
+    End Function
+
+    ''' <summary>
+    ''' Shows the enrolment dialog that LoadJoumonForm gave (Nothing: not installed) for the user
+    ''' name and registered templates of ht and, after OK, puts the templates it captured into ht
+    ''' under the names the edit reads (UserTemplate, MatchingTemplate, Result).
+    ''' </summary>
+    Private Function showJoumonForm(ByVal dialog As Bt.Library.UserAuth.BiometricPlugin.IJoumonForm, ByVal ht As Hashtable) As Boolean
+      If dialog Is Nothing Then Return False
+      dialog.UserName = Convert.ToString(ht.Item("UserName"))
+      dialog.StoredTemplateList = DirectCast(ht.Item("TemplateList"), Specialized.StringCollection)
+      If dialog.ShowDialog(Me) <> DialogResult.OK Then Return False
+      ht.Item("UserTemplate") = dialog.CapturedStoreTemplate
+      ht.Item("MatchingTemplate") = dialog.CapturedMatchTemplate
+      ht.Item("Result") = True
+      Return True
     End Function
 
     Private Function getDLLPath() As String
