@@ -291,6 +291,8 @@ Public Class CHIDCardPlugin
     Public Function IsInstalled() As Boolean
 
         Dim strPath As String = getAppPath()
+        ' no registry key: no path to look at (a FileInfo of "" throws)
+        If strPath = "" Then Return False
         Dim fi As New FileInfo(strPath)
         Return fi.Exists
 

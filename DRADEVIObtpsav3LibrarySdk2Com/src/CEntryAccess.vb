@@ -55,6 +55,20 @@ Public MustInherit Class CEntryAccess
             End Sub)
     End Function
 
+    ''' <summary>
+    ''' Reads the device's authentication device (a card reader or a biometric reader: the AuthDevice
+    ''' item of AppReqGetDevicePermanentSetting) into setting; a device that keeps none
+    ''' (GeneralNotSupported) leaves it as it is.
+    ''' </summary>
+    Protected Function ReadAuthDevice(ByVal setting As Device.AdminSetting.Permanent.CAuthDeviceSetting) As Boolean
+        Dim reply As XmlDocument = Send("AppReqGetDevicePermanentSetting", String.Format( _
+            "<AppReqGetDevicePermanentSetting><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><RequestItem>AuthDevice</RequestItem></AppReqGetDevicePermanentSetting>", m_AuthKey))
+        If reply Is Nothing Then Return m_ErrorDetails = "GeneralNotSupported"
+        Dim node As XmlNode = reply.SelectSingleNode("//*[local-name()='AuthDevice']")
+        If node IsNot Nothing Then FromXml(node, setting)
+        Return True
+    End Function
+
     ''' <summary>Sets one entry on the locked device; auto lets the device number a new one.</summary>
     Protected Function SetEntry(ByVal family As String, ByVal entryXml As String, Optional ByVal auto As Boolean = False) As Boolean
         Return Send("AppReqSet" & family, String.Format( _
@@ -63,7 +77,7 @@ Public MustInherit Class CEntryAccess
     End Function
 
     ''' <summary>Deletes the entry whose keyName is key from the locked device.</summary>
-    Private Function DeleteEntry(ByVal family As String, ByVal keyName As String, ByVal key As String) As Boolean
+    Protected Function DeleteEntry(ByVal family As String, ByVal keyName As String, ByVal key As String) As Boolean
         Return Send("AppReqDelete" & family, String.Format( _
             "<AppReqDelete{0}><OperatorInfo><AuthKey>{1}</AuthKey></OperatorInfo><LockKey>{2}</LockKey><AllItem>false</AllItem><{3}>{4}</{3}></AppReqDelete{0}>", _
             family, m_AuthKey, m_LockKey, keyName, Escape(key))) IsNot Nothing

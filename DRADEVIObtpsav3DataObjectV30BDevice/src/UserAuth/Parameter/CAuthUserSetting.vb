@@ -341,7 +341,7 @@ Public Class CAuthUserSetting
 
 #Region "Bulk maintenance (004)"
     ''' <summary>Whether the account is stopped (On/Off).</summary>
-    Public Property AccountStop() As String
+    Public Property AccountStop() As String = "Off"
     ''' <summary>Whether the user's track follows the user (On/Off).</summary>
     Public Property SynchronizedTrack() As String
     Public Property CopyCustomPattern() As New CUserCustomPattern

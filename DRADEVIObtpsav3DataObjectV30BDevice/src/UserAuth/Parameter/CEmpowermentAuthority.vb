@@ -8,9 +8,9 @@ Namespace UserAuth.Parameter
     ''' </summary>
     <XmlType(Namespace:="DataObjectV30B.Device.UserAuth.Parameter")> _
     Public Class CEmpowermentAuthority
-        Public Property Admin() As String
-        Public Property BoxAdmin() As String
-        Public Property EditAdminType() As String
+        Public Property Admin() As String = "Off"
+        Public Property BoxAdmin() As String = "Off"
+        Public Property EditAdminType() As String = "Off"
         Public Property AdminEx() As New CAdminEx
 
         <XmlIgnore()> _
@@ -53,7 +53,7 @@ Namespace UserAuth.Parameter
     ''' </summary>
     <XmlType(Namespace:="DataObjectV30B.Device.UserAuth.Parameter")> _
     Public Class CAdminEx
-        Public Property AdminType() As String
+        Public Property AdminType() As String = "NoAdmin"
         Public Property DetailMode() As New CAdminDetailMode
 
         Public Function Copy() As CAdminEx
@@ -66,9 +66,9 @@ Namespace UserAuth.Parameter
     ''' </summary>
     <XmlType(Namespace:="DataObjectV30B.Device.UserAuth.Parameter")> _
     Public Class CAdminDetailMode
-        Public Property Security() As String
-        Public Property Network() As String
-        Public Property Authentication() As String
+        Public Property Security() As String = "Off"
+        Public Property Network() As String = "Off"
+        Public Property Authentication() As String = "Off"
 
         <XmlIgnore()> _
         Public Property IsSecurity() As Boolean

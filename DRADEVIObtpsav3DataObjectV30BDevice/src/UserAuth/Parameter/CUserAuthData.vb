@@ -8,7 +8,7 @@ Namespace UserAuth.Parameter
         ''' <summary>
         ''' DeviceAuthMethod, AuthNo, AuthDataSize, AuthData and CardType are the serialized fields.
         ''' The fields from AuthDataBio on back properties marked XmlIgnore, so they are not written
-        ''' to XML and stay Nothing until set.
+        ''' to XML; the card payloads start empty, as bulk maintenance (004) reads their lengths.
         ''' </summary>
         Private myDeviceAuthMethod As String             'DeviceAuthMethod
         Private myAuthNo As String   'AuthNo
@@ -17,13 +17,13 @@ Namespace UserAuth.Parameter
         Private myCardType As String                     'CardType
         Private myAuthDataBio As String                  'AuthDataBio
         Private myAuthDataBioMatch As String             'AuthDataBioMatch  Biometric認証の一致データ
-        Private myAuthDataMifare As String               'AuthDataMifare
-        Private myAuthDataFelica As String
-        Private myAuthDataFcfGeneric As String
-        Private myAuthDataFcfCampus As String
-        Private myAuthDataSsfc As String
-        Private myAuthDataMifarePid As String
-        Private myAuthDataLegicPid As String
+        Private myAuthDataMifare As String = ""          'AuthDataMifare
+        Private myAuthDataFelica As String = ""
+        Private myAuthDataFcfGeneric As String = ""
+        Private myAuthDataFcfCampus As String = ""
+        Private myAuthDataSsfc As String = ""
+        Private myAuthDataMifarePid As String = ""
+        Private myAuthDataLegicPid As String = ""
 
         ''' <summary>
         ''' The method checks below compare against these exact strings with ordinal, case-sensitive
@@ -233,19 +233,10 @@ Namespace UserAuth.Parameter
 
         Public Function Copy() As CUserAuthData
 
-            ' Only the five serialized properties are carried over. The XmlIgnore card and
-            ' biometric payloads are left Nothing in the copy.
-            Dim objInfo As New CUserAuthData
-            With objInfo
-                .DeviceAuthMethod = Me.DeviceAuthMethod
-                .AuthNo = Me.AuthNo
-                .AuthDataSize = Me.AuthDataSize
-                .AuthData = Me.AuthData
-                .CardType = Me.CardType
-                .EditFlag = Me.EditFlag
-            End With
-
-            Return objInfo
+            ' Every field is a text or an edit state, so a shallow copy is a whole one: the
+            ' serialized properties, the card and biometric payloads and bulk maintenance's (004)
+            ' per-kind data and edit states, which its user editor and its write read from copies.
+            Return DirectCast(MemberwiseClone(), CUserAuthData)
 
         End Function
 
@@ -553,16 +544,16 @@ Namespace UserAuth.Parameter
         ''' The card and biometric data that bulk maintenance (004) keeps per kind, and whether each
         ''' is to be written (NotUse: nothing to write); not serialized, like the payloads above.
         ''' </summary>
-        <XmlIgnore()> Public Property AuthDataAndroid() As String
+        <XmlIgnore()> Public Property AuthDataAndroid() As String = ""
         <XmlIgnore()> Public Property AuthDataBio2() As String
         <XmlIgnore()> Public Property AuthDataBioMatch2() As String
-        <XmlIgnore()> Public Property AuthDataFcf() As String
-        <XmlIgnore()> Public Property AuthDataFcfCam() As String
-        <XmlIgnore()> Public Property AuthDataFelicaPrivate() As String
-        <XmlIgnore()> Public Property AuthDataHid() As String
-        <XmlIgnore()> Public Property AuthDataHidiClass() As String
-        <XmlIgnore()> Public Property AuthDataMultiple() As String
-        <XmlIgnore()> Public Property AuthDataOther() As String
+        <XmlIgnore()> Public Property AuthDataFcf() As String = ""
+        <XmlIgnore()> Public Property AuthDataFcfCam() As String = ""
+        <XmlIgnore()> Public Property AuthDataFelicaPrivate() As String = ""
+        <XmlIgnore()> Public Property AuthDataHid() As String = ""
+        <XmlIgnore()> Public Property AuthDataHidiClass() As String = ""
+        <XmlIgnore()> Public Property AuthDataMultiple() As String = ""
+        <XmlIgnore()> Public Property AuthDataOther() As String = ""
         ''' <summary>The biometric reader of the template (Au101, Au102).</summary>
         <XmlIgnore()> Public Property BiometricAuthDeviceType() As String
         <XmlIgnore()> Public Property AndroidEditFlag() As Common.CEnumDefine.EEditFlag = Common.CEnumDefine.EEditFlag.NotUse

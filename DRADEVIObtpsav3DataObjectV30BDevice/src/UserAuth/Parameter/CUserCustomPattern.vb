@@ -7,8 +7,8 @@ Namespace UserAuth.Parameter
     ''' </summary>
     <XmlType(Namespace:="DataObjectV30B.Device.UserAuth.Parameter")> _
     Public Class CUserCustomPattern
-        Public Property Enable() As String
-        Public Property CustomPattern() As String
+        Public Property Enable() As String = "Off"
+        Public Property CustomPattern() As String = ""
 
         <XmlIgnore()> _
         Public Property IsEnable() As Boolean

@@ -125,10 +125,11 @@ Namespace AdminSetting.Permanent.Parameter
         Public Function Copy() As CBiometricAuthSetting
             Dim objInfo As New CBiometricAuthSetting
             With objInfo
-                ' All three members are strings, so plain assignment copies them fully.
+                ' All members are strings, so plain assignment copies them fully.
                 .BioActionSetting = Me.BioActionSetting
                 .AlarmSound = Me.AlarmSound
                 .SecurityLevel = Me.SecurityLevel
+                .BiometricAuthDeviceType = Me.BiometricAuthDeviceType
             End With
             Return objInfo
         End Function
