@@ -36,6 +36,15 @@ Friend Class WizardDriver
     Public NewName As String = ""
     ''' <summary>Whether the track editor's Sync box is ticked (the track then written to every device).</summary>
     Public TrackSync As Boolean
+    ''' <summary>
+    ''' The user editor's card or finger button that the user wizard's editor presses for the first user listed (its tab
+    ''' shown, the first card kind listed picked): btnRead_ICCard_Acs, btnInput_ICCard_Acs (which types CardId),
+    ''' btnBioRead101_Acs; the editor's OK once it is on top again.
+    ''' </summary>
+    Public UserAuthButton As String = ""
+    Public CardId As String = ""
+    ''' <summary>Whether the user wizard's edit page imports card IDs (FeliCa) from FilePath for the users listed.</summary>
+    Public ImportCards As Boolean
 
     Public Sub New()
         AddHandler m_Timer.Tick, AddressOf Answer
@@ -74,6 +83,10 @@ Friend Class WizardDriver
             Click(dialog, CType(dialog.AcceptButton, Button))
             Return
         End If
+        If dialog.GetType().FullName = "DRADEVIO.bt.psa.v3.Library.ICCardImportLib.GUI.FWizardMain" Then
+            AnswerCardImport(dialog)
+            Return
+        End If
         Select Case dialog.GetType().Name
             Case "MessageBoxForm"
                 If Not m_Done.Add(dialog) Then Return
@@ -101,6 +114,22 @@ Friend Class WizardDriver
                 If templates.Items.Count > 0 Then templates.Items(0).Selected = True
                 Click(dialog, Find(dialog, "btnOK"))
             Case "FUserEdit"
+                If UserAuthButton.Length > 0 Then
+                    If m_Done.Add(dialog) Then
+                        Dim button As Control = Find(dialog, UserAuthButton)
+                        Dim page As Control = button.Parent
+                        While Not TypeOf page Is TabPage
+                            page = page.Parent
+                        End While
+                        CType(page.Parent, TabControl).SelectedTab = CType(page, TabPage)
+                        Dim cards As ListView = CType(Find(dialog, "lstICCardSetting"), ListView)
+                        If cards IsNot Nothing AndAlso cards.Items.Count > 0 Then cards.Items(0).Selected = True
+                        Click(dialog, button)
+                    ElseIf m_Done.Add(UserAuthButton) Then
+                        Click(dialog, Find(dialog, "btnOK"))
+                    End If
+                    Return
+                End If
                 If Not m_Done.Add(dialog) Then Return
                 If NewName.Length > 0 Then
                     Find(dialog, "txtUserName").Text = NewName
@@ -108,6 +137,21 @@ Friend Class WizardDriver
                     Find(dialog, "txtUserName").Text = NewUser
                     Find(dialog, "txtPassword").Text = NewUser & "pw"
                 End If
+                Click(dialog, Find(dialog, "btnOK"))
+            Case "FCardIdInput"
+                If Not m_Done.Add(dialog) Then Return
+                Find(dialog, "txtCardId").Text = CardId
+                Click(dialog, Find(dialog, "btnOK"))
+            Case "JoumonMainForm"
+                ' 095's finger enrolment: Start while it is enabled (one capture each), then OK
+                If Find(dialog, "btnStart").Enabled Then
+                    Click(dialog, Find(dialog, "btnStart"))
+                ElseIf Find(dialog, "btnOK").Enabled AndAlso m_Done.Add(dialog) Then
+                    Click(dialog, Find(dialog, "btnOK"))
+                End If
+            Case "FSelectICCardType"
+                If Not m_Done.Add(dialog) Then Return
+                CType(Find(dialog, "rdoFelica"), RadioButton).Checked = True
                 Click(dialog, Find(dialog, "btnOK"))
             Case "FTrackEdit"
                 If Not m_Done.Add(dialog) Then Return
@@ -170,7 +214,8 @@ Friend Class WizardDriver
                     ' appends NewUser; the track wizard's edit page opens TrackName's row (or a new track) in its editor, the
                     ' address-book wizard's (and, with NewName, the user wizard's) its first entry.
                     Dim edit As Control = If(NewTrackName.Length > 0, Find(page, If(TrackName.Length > 0, "btnEdit_Acs", "btnAppend_Acs")), If(NewName.Length > 0, Find(page, "btnEdit_Acs"), Nothing))
-                    Dim pick As Control = If(Find(page, "btnSelect_Acs"), If(NewUser.Length > 0, Find(page, "btnAppend_Acs"), If(FilePath.Length > 0, Find(page, "btnImportFromFile_Acs"), edit)))
+                    If UserAuthButton.Length > 0 Then edit = Find(page, "btnEdit_Acs")
+                    Dim pick As Control = If(Find(page, "btnSelect_Acs"), If(NewUser.Length > 0, Find(page, "btnAppend_Acs"), If(ImportCards, Find(page, "btnImportICCard"), If(FilePath.Length > 0, Find(page, "btnImportFromFile_Acs"), edit))))
                     Dim list As ListView = CType(If(Find(page, "lstDevice"), If(pick IsNot Nothing, Find(page, "ltvDeviceList"), Nothing)), ListView)
                     If list IsNot Nothing Then
                         For Each item As ListViewItem In list.Items
@@ -192,6 +237,28 @@ Friend Class WizardDriver
                     Click(dialog, nextButton)
                 End If
         End Select
+    End Sub
+
+    ''' <summary>
+    ''' 057's card-ID import wizard, on each of its pages once: past the parse page, each field from the column at
+    ''' its own position, every record read.
+    ''' </summary>
+    Private Sub AnswerCardImport(ByVal dialog As Form)
+        Dim page As Control = Find(dialog, "pnlClient_No").Controls(0)
+        If Not m_Done.Add(page) Then Return
+        If Find(page, "btnSelect_Acs") IsNot Nothing Then
+            For Each item As ListViewItem In CType(Find(page, "lstData"), ListView).Items
+                item.Selected = True
+            Next
+            CType(Find(page, "btnSelect_Acs"), Button).PerformClick()
+            Click(dialog, Find(dialog, "btnRead_Acs"))
+            Return
+        End If
+        If Find(page, "btnSet_Acs") IsNot Nothing Then
+            CType(Find(page, "btnSet_Acs"), Button).PerformClick()
+            CType(Find(page, "btnSet_Acs"), Button).PerformClick()
+        End If
+        Click(dialog, Find(dialog, "btnNext_Acs"))
     End Sub
 
     ''' <summary>

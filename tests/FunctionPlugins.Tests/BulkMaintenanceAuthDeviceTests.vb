@@ -1,0 +1,126 @@
+Imports Microsoft.Win32
+Imports DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Wizard.user
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
+Imports DRADEVIO.bt.psa.v3.DataObjectV30B
+Imports DRADEVIO.bt.psa.v3.DataObjectV30B.Device.UserAuth
+Imports DRADEVIO.bt.psa.v3.Library.Sdk2Com
+
+''' <summary>
+''' The user wizard's card and finger registration (004's editor and its card-ID import) over two stand-ins that
+''' authenticate their users with a FeliCa card reader (Sdk2Com.Tests' device-card.xml) or a finger-vein reader
+''' (device-finger.xml): the card read through the card reader's stand-in (stubs/SecureICCardPlugin, registered as
+''' its installer does), the finger through 095's dialog in the program's runtime folder.
+''' </summary>
+Partial Public Class BulkMaintenanceTests
+
+    Private Const READER_KEY As String = "SOFTWARE\SYVOZA JALNEVO\PSDAV2"
+
+    Private Sub UseDevices(ByVal dataFile As String)
+        For i As Integer = 0 To m_Devices.Count - 1
+            m_Devices(i).Stop()
+            m_Devices(i) = New OpenApiDevice.DeviceServer(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, dataFile))
+            m_Devices(i).Start(0)
+        Next
+    End Sub
+
+    ''' <summary>Each user's data of the device's kind as the wizard reads it back.</summary>
+    Private Function AuthData(ByVal device As OpenApiDevice.DeviceServer, ByVal kind As Func(Of Parameter.CUserAuthData, String)) As Dictionary(Of String, String)
+        Dim read As New CGetAuthentication(m_Folder, CDevice.VLANCase.Non) With {.HostAddress = "127.0.0.1:" & device.Port, .RegisteredMfpName = "stand-in", .AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD}
+        Assert.True(read.Execute())
+        Return read.TargetDevice.DeviceDataB02.Authentication.UserCollection.Cast(Of CUserInfo)().ToDictionary(Function(u) u.AuthUserSetting.UserName, Function(u) kind(u.UserAuthData))
+    End Function
+
+    Private Function RunUserWizard(ByVal driver As WizardDriver) As String
+        Dim wizard As New CUserMaintenanceWizard(DeviceList(), Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption With {.BulkFunctionLogNearFullGoNext = True})
+        wizard.Execute()
+        Return String.Join(",", driver.Pages) & " | " & String.Join(" | ", driver.Messages) & " | " & String.Join(",", driver.Results)
+    End Function
+
+    ''' <summary>A FeliCa card on the reader (the file PSA_CARDREADER_CARD names), the reader installed as its installer does it.</summary>
+    Private Sub WithCardReader(ByVal card As String, ByVal run As Action)
+        Dim cardFile As String = Path.Combine(m_Folder, "card")
+        File.WriteAllText(cardFile, card)
+        Environment.SetEnvironmentVariable("PSA_CARDREADER_CARD", cardFile)
+        Using key As RegistryKey = Registry.LocalMachine.CreateSubKey(READER_KEY)
+            key.SetValue("AU201Ver210Path", Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "SecureICCardPlugin", "Debug")))
+        End Using
+        Try
+            run()
+        Finally
+            Using key As RegistryKey = Registry.LocalMachine.CreateSubKey(READER_KEY)
+                key.DeleteValue("AU201Ver210Path", False)
+            End Using
+            Environment.SetEnvironmentVariable("PSA_CARDREADER_CARD", Nothing)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ACardReadInTheUserEditorIsOnBothDevices()
+        UseDevices("device-card.xml")
+        WithCardReader("Felica 0123456789ABCDEF",
+            Sub()
+                Using driver As New WizardDriver With {.AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD, .UserAuthButton = "btnRead_ICCard_Acs"}
+                    Dim trace As String = RunUserWizard(driver)
+                    For Each device As OpenApiDevice.DeviceServer In m_Devices
+                        Assert.True(AuthData(device, Function(d) d.AuthDataFelica)("alice") = "0123456789ABCDEF", trace)
+                    Next
+                End Using
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ACardIdTypedInTheUserEditorIsOnBothDevices()
+        UseDevices("device-card.xml")
+        Using driver As New WizardDriver With {.AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD, .UserAuthButton = "btnInput_ICCard_Acs", .CardId = "FEDCBA9876543210"}
+            Dim trace As String = RunUserWizard(driver)
+            For Each device As OpenApiDevice.DeviceServer In m_Devices
+                Assert.True(AuthData(device, Function(d) d.AuthDataFelica)("alice") = "FEDCBA9876543210", trace)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CardIdsImportedFromAFileAreWrittenToTheirUsers()
+        UseDevices("device-card.xml")
+        Dim cards As String = Path.Combine(m_Folder, "cards.csv")
+        File.WriteAllLines(cards, {"alice,1111222233334444", "bob,5555666677778888"})
+        Using driver As New WizardDriver With {.AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD, .ImportCards = True, .FilePath = cards}
+            Dim trace As String = RunUserWizard(driver)
+            For Each device As OpenApiDevice.DeviceServer In m_Devices
+                Dim ids As Dictionary(Of String, String) = AuthData(device, Function(d) d.AuthDataFelica)
+                Assert.True(ids("alice") = "1111222233334444" AndAlso ids("bob") = "5555666677778888", trace)
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The finger on the reader stand-in (PSA_JOUMON_FINGER), enrolled in 095's dialog, which 004 loads from the program's
+    ''' runtime folder beside the running executable (here the test runner's: the program's folder is linked there, as
+    ''' the program's install holds it).
+    ''' </summary>
+    <Fact>
+    Public Sub AFingerEnrolledInTheUserEditorIsOnBothDevices()
+        UseDevices("device-finger.xml")
+        Dim finger As String = Path.Combine(m_Folder, "finger")
+        File.WriteAllText(finger, "vein pattern of alice's index finger")
+        Environment.SetEnvironmentVariable("PSA_JOUMON_FINGER", finger)
+        Dim installed As String = Path.Combine(Windows.Forms.Application.StartupPath, "plugins", "PSDA")
+        Dim runtime As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "DRADEVIObtpsdaCoreDeviceManager", "Debug", "plugins", "PSDA", "runtime"))
+        Directory.CreateDirectory(installed)
+        System.Diagnostics.Process.Start("ln", "-sfn """ & runtime & """ """ & Path.Combine(installed, "runtime") & """").WaitForExit()
+        Try
+            Using driver As New WizardDriver With {.AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD, .UserAuthButton = "btnBioRead101_Acs"}
+                Dim trace As String = RunUserWizard(driver)
+                Dim templates As IEnumerable(Of String) = m_Devices.Select(Function(device) AuthData(device, Function(d) d.AuthDataBio)("alice"))
+                Assert.True(Not String.IsNullOrEmpty(templates(0)) AndAlso templates.Distinct().Count() = 1, trace)
+            End Using
+        Finally
+            System.Diagnostics.Process.Start("rm", "-f """ & Path.Combine(installed, "runtime") & """").WaitForExit()
+            For Each folder As String In {installed, Path.GetDirectoryName(installed)}
+                If Directory.GetFileSystemEntries(folder).Length = 0 Then Directory.Delete(folder)
+            Next
+            Environment.SetEnvironmentVariable("PSA_JOUMON_FINGER", Nothing)
+        End Try
+    End Sub
+
+End Class
