@@ -2,6 +2,12 @@
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define.Objects.Defines.Parameter
 #ElseIf IOPPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Define.Objects.Defines.Parameter
+#ElseIf IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Define.Objects.Defines.Parameter
+#ElseIf ICARUSPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Define.Objects.Defines.Parameter
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Define.Objects.Defines.Parameter
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Define.Objects.Defines.Parameter
 #End If
@@ -27,6 +33,9 @@ Namespace GUI.UserComponent
             CT_6
             CT_7
             CT_8
+            ' The name box of a program key, as plug-ins 176 and 035 call it.
+            UnderLine
+            TYPE_TEXT
         End Enum
 
         Friend WithEvents txtData As New TextBox With {.Name = "txtData", .Dock = DockStyle.Fill}

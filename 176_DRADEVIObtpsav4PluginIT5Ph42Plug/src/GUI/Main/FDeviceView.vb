@@ -209,7 +209,7 @@ Namespace GUI.Main
             Select Case nodeType
                 Case NodeType.DeviceSystemType, NodeType.DeviceCounterType, _
                      NodeType.AuthAccountType, NodeType.AuthUserType, _
-                     NodeType.AddressRootType, NodeType.AddressSpeedDialType, NodeType.AddressGroupType, _
+                     NodeType.AddressRootType, NodeType.AddressSpeedDialType, NodeType.AddressGroupType, NodeType.AddressProgramType, _
                      NodeType.AdminWeeklySettingType
                     Return True
             End Select
@@ -234,6 +234,8 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpAbbrSetting(info, device, m_ParameterInfo)
                 Case NodeType.AddressGroupType
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
+                Case NodeType.AddressProgramType
+                    Return New MdiChild.AddressSetting.MfpProgramKeySetting(info, device, m_ParameterInfo)
                 Case NodeType.AdminWeeklySettingType
                     Return New MdiChild.AdminSetting.PowerManage.MfpWeeklyTimerSetting(info, device, m_ParameterInfo)
             End Select

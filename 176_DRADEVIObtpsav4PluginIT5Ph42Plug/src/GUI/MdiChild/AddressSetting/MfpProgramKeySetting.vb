@@ -301,7 +301,7 @@ Public Class MfpProgramKeySetting
 
                 ' A key marked for deletion cannot be edited, and below it cannot be pasted onto
                 ' either.
-                If Me.SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.EditDelete Then
+                If Me.SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     Me.SetEnabledEditButton(False)
                 Else
                     Me.SetEnabledEditButton(EnableEditStatus)
@@ -315,7 +315,7 @@ Public Class MfpProgramKeySetting
                 Else
                     Me.SetEnabledDeleteButton(False)
                     Me.SetEnabledCopyButton(False)
-                    If Me.SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.EditDelete Then
+                    If Me.SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Deleted Then
                         Me.SetEnabledPasteButton(False)
                     Else
                         Me.SetEnabledPasteButton(Me.IsExistCopyData(DataEmptyUnderStatus))
@@ -683,20 +683,20 @@ Public Class MfpProgramKeySetting
         ' baseline starts from the edited key, so fields SettingDefault leaves alone match it and
         ' are not counted as changes.
         Select Case GetOriginalInfo(intIndex).EditFlag
-            Case CEnumDefine.EEditFlag.Registed
-                If objEditProgramKey.EditFlag = CEnumDefine.EEditFlag.EditDelete Then
+            Case CEnumDefine.EEditFlag.Registered
+                If objEditProgramKey.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     ' 削除済みの場合は初期値で作成
                     objOriginalProgramKey = objEditProgramKey.Copy()
                     Utility.CProgramKey.SettingDefault(objOriginalProgramKey, m_DeviceInfo.IsA4Device())
-                    objOriginalProgramKey.EditFlag = CEnumDefine.EEditFlag.Registed
+                    objOriginalProgramKey.EditFlag = CEnumDefine.EEditFlag.Registered
                 Else
                     objOriginalProgramKey = GetOriginalInfo(intIndex).Copy()
                 End If
-            Case CEnumDefine.EEditFlag.NoRegist
+            Case CEnumDefine.EEditFlag.NotRegistered
                 ' 未登録の場合は初期値で作成
                 objOriginalProgramKey = objEditProgramKey.Copy()
                 Utility.CProgramKey.SettingDefault(objOriginalProgramKey, m_DeviceInfo.IsA4Device())
-                objOriginalProgramKey.EditFlag = CEnumDefine.EEditFlag.NoRegist
+                objOriginalProgramKey.EditFlag = CEnumDefine.EEditFlag.NotRegistered
             Case Else
                 objOriginalProgramKey = GetOriginalInfo(intIndex).Copy()
         End Select
@@ -759,16 +759,16 @@ Public Class MfpProgramKeySetting
                         End If
 
                         ' An edit that ends equal to the baseline returns to the baseline's flag.
-                        ' Otherwise Registed becomes EditModify and NoRegist becomes EditRegist.
+                        ' Otherwise Registered becomes Modified and NotRegistered becomes Appended.
                         ' Any other flag keeps whatever the dialog left on the key.
                         If .EditProgramKey.Equals(objOriginalProgramKey) Then
                             .EditProgramKey.EditFlag = enuEditFlag
                         Else
                             Select Case enuEditFlag
-                                Case CEnumDefine.EEditFlag.Registed
-                                    .EditProgramKey.EditFlag = CEnumDefine.EEditFlag.EditModify
-                                Case CEnumDefine.EEditFlag.NoRegist
-                                    .EditProgramKey.EditFlag = CEnumDefine.EEditFlag.EditRegist
+                                Case CEnumDefine.EEditFlag.Registered
+                                    .EditProgramKey.EditFlag = CEnumDefine.EEditFlag.Modified
+                                Case CEnumDefine.EEditFlag.NotRegistered
+                                    .EditProgramKey.EditFlag = CEnumDefine.EEditFlag.Appended
                             End Select
                         End If
 
@@ -842,10 +842,10 @@ Public Class MfpProgramKeySetting
                             strTargetData.EditFlag = enuEditFlag
                         Else
                             Select Case enuEditFlag
-                                Case CEnumDefine.EEditFlag.Registed
-                                    strTargetData.EditFlag = CEnumDefine.EEditFlag.EditModify
-                                Case CEnumDefine.EEditFlag.NoRegist
-                                    strTargetData.EditFlag = CEnumDefine.EEditFlag.EditRegist
+                                Case CEnumDefine.EEditFlag.Registered
+                                    strTargetData.EditFlag = CEnumDefine.EEditFlag.Modified
+                                Case CEnumDefine.EEditFlag.NotRegistered
+                                    strTargetData.EditFlag = CEnumDefine.EEditFlag.Appended
                             End Select
                         End If
 
@@ -950,15 +950,15 @@ Public Class MfpProgramKeySetting
             objProgramKey = Me.SelectedObject(cnt)
             With objProgramKey
                 Select Case .EditFlag
-                    ' Keys known to the device are marked EditDelete so the deletion can be
+                    ' Keys known to the device are marked Deleted so the deletion can be
                     ' written back. Keys that were only registered or cancelled here fall back to
-                    ' NoRegist. NoRegist and EditDelete keys keep their flag.
-                    Case CEnumDefine.EEditFlag.EditModify, CEnumDefine.EEditFlag.Registed
-                        .EditFlag = CEnumDefine.EEditFlag.EditDelete
-                    Case CEnumDefine.EEditFlag.EditRegist
-                        .EditFlag = CEnumDefine.EEditFlag.NoRegist
-                    Case CEnumDefine.EEditFlag.CancelSend, CEnumDefine.EEditFlag.CancelSendFinal
-                        .EditFlag = CEnumDefine.EEditFlag.NoRegist
+                    ' NotRegistered. NotRegistered and Deleted keys keep their flag.
+                    Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
+                        .EditFlag = CEnumDefine.EEditFlag.Deleted
+                    Case CEnumDefine.EEditFlag.Appended
+                        .EditFlag = CEnumDefine.EEditFlag.NotRegistered
+                    Case CEnumDefine.EEditFlag.OnError, CEnumDefine.EEditFlag.OnErrorDuplicate
+                        .EditFlag = CEnumDefine.EEditFlag.NotRegistered
                 End Select
                 ' Every selected key is then cleared to the "None" mode and defaults, whatever its
                 ' flag.
@@ -1066,8 +1066,8 @@ Public Class MfpProgramKeySetting
                 ' 番号以外の属性
                 .Item(objProgramKeyIndex) = objPasteProgramKey.Item(cnt).Copy
                 With .Item(objProgramKeyIndex)
-                    ' Pasted keys are always EditRegist, whatever flag the target row had.
-                    .EditFlag = CEnumDefine.EEditFlag.EditRegist
+                    ' Pasted keys are always Appended, whatever flag the target row had.
+                    .EditFlag = CEnumDefine.EEditFlag.Appended
                     .KeyNo = strKeyNo
 
                     ' sMIMEコンフィグの設定

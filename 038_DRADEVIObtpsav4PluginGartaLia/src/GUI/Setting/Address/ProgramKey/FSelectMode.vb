@@ -1,4 +1,17 @@
+' Plug-ins 176, 171 and 035 compile this file too, with IT5PH42PLUGIN, ICARUSPH10PLUGIN or DENEBRENNEVOPH10PLUGIN defined: their names and device data are V6.1.3's, V6.5's and V7.1's (MfpData).
+#If IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#ElseIf ICARUSPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV42
+#End If
 
 Namespace GUI.Setting.Address.ProgramKey
     ''' <summary>
@@ -18,13 +31,15 @@ Namespace GUI.Setting.Address.ProgramKey
         Friend btnCancel As New Button With {.Name = "btnCancel", .Text = "Cancel", .Left = 196, .Top = 8, .Width = 88, .DialogResult = DialogResult.Cancel}
 
         Private myParameterInfo As CParameterInfo
-        Private myDeviceInfo As DataObjectV42.CDevice
+        Private myDeviceInfo As MfpData.CDevice
+        Private myIsVLANCall As Boolean
 
-        Public Property EditProgramKey() As DataObjectV42.Device.Address.CProgramKey
+        Public Property EditProgramKey() As MfpData.Device.Address.CProgramKey
 
-        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV42.CDevice)
+        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As MfpData.CDevice, Optional ByVal _IsVLANCall As Boolean = False)
             myParameterInfo = _ParameterInfo
             myDeviceInfo = _DeviceInfo
+            myIsVLANCall = _IsVLANCall
             Me.Name = "FSelectMode"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
             Me.ClientSize = New Drawing.Size(300, 380)
@@ -44,9 +59,19 @@ Namespace GUI.Setting.Address.ProgramKey
             Return "Scan"
         End Function
 
+        ''' <summary>Whether the device offers a send mode, on the second network (VLAN) by its own settings.</summary>
+        Private Function IsEnableSendMode(ByVal strSendMode As String) As Boolean
+#If IT5PH42PLUGIN Or DENEBRENNEVOPH10PLUGIN Then
+            If myIsVLANCall Then
+                Return myParameterInfo.IsEnableSendModeVLAN(GetSendGroup(strSendMode), strSendMode, myDeviceInfo, EditProgramKey)
+            End If
+#End If
+            Return myParameterInfo.IsEnableSendMode(GetSendGroup(strSendMode), strSendMode, myDeviceInfo, EditProgramKey)
+        End Function
+
         Private Sub FSelectMode_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
             For Each strSendMode As String In mySendModes
-                If myParameterInfo.IsEnableSendMode(GetSendGroup(strSendMode), strSendMode, myDeviceInfo, EditProgramKey) Then
+                If IsEnableSendMode(strSendMode) Then
                     grpSendMode.Controls.Add(New RadioButton With {.Name = "rdo" & strSendMode & "_Acs", .Tag = strSendMode, .AutoSize = True, _
                                                                    .Text = myParameterInfo.GetSendModeNameProgramKey(strSendMode, True), _
                                                                    .Checked = (grpSendMode.Controls.Count = 0)})
@@ -59,7 +84,11 @@ Namespace GUI.Setting.Address.ProgramKey
                 If rdoMode.Checked Then
                     EditProgramKey.SendConfiguration.SendGroup = GetSendGroup(CStr(rdoMode.Tag))
                     EditProgramKey.SendConfiguration.AddressInfo.SendMode = CStr(rdoMode.Tag)
+#If IT5PH42PLUGIN Or DENEBRENNEVOPH10PLUGIN Then
+                    Utility.CProgramKey.SetDefaultValue_ScanFax(EditProgramKey, myDeviceInfo.IsA4Device())
+#Else
                     Utility.CProgramKey.SetDefaultValue_ScanFax(EditProgramKey)
+#End If
                     Me.DialogResult = DialogResult.OK
                 End If
             Next

@@ -2,6 +2,12 @@
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 #ElseIf IOPPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
+#ElseIf IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+#ElseIf ICARUSPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
 #End If

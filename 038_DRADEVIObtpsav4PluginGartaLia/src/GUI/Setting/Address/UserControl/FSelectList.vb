@@ -4,6 +4,15 @@ Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 #ElseIf IOPPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
+#ElseIf IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#ElseIf ICARUSPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV42

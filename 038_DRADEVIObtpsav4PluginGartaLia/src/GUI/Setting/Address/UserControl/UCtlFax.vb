@@ -2,14 +2,32 @@
 Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.UserComponent
 Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define.Objects.Address.CAbbr
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 #ElseIf IOPPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.UserComponent
 Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Define.Objects.Address.CAbbr
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
+#ElseIf IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Define.Objects.Address.CAbbr
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#ElseIf ICARUSPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Define.Objects.Address.CAbbr
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Define.Objects.Address.CAbbr
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
 #Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.UserComponent
 Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.GartaLia.Define.Objects.Address.CAbbr
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV42
 #End If
 
 Namespace GUI.Setting.Address.UserControl
@@ -24,7 +42,7 @@ Namespace GUI.Setting.Address.UserControl
         Friend chkLine2 As CheckBox = AddCheck("Line2", "Send on line 2")
 
         Public Sub InitControl(ByVal objDefine As DefAbbr.CFaxMode, ByRef objLabelNecessary As Label, ByRef objToolTip As ToolTip, _
-                               ByVal blnFax2nd As Boolean, Optional ByVal blnPrefixSuffix As Boolean = False)
+                               ByVal blnFax2nd As Boolean, Optional ByVal blnPrefixSuffix As Boolean = False, Optional ByVal objDeviceInfo As MfpData.CDevice = Nothing)
             InitField(txtPhoneNumber, objDefine.PhoneNumber, PsaInputText.ControlType.Char, objLabelNecessary, objToolTip)
             chkLine2.Visible = blnFax2nd
         End Sub

@@ -8,6 +8,21 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.UserComponent
 Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Define.Objects.Address.CAbbr
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
+#ElseIf IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Define.Objects.Address.CAbbr
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#ElseIf ICARUSPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Define.Objects.Address.CAbbr
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Define.Objects.Address.CAbbr
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
 #Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.UserComponent
@@ -33,7 +48,8 @@ Namespace GUI.Setting.Address.UserControl
         End Sub
 
         Public Sub InitControl(ByVal objDefine As DefAbbr.CBoxMode, ByRef objToolTip As ToolTip, ByVal enmType As FSelectList.DataType, _
-                               ByVal objSecurity As MfpData.Device.AdminSetting.Permanent.CSecurity)
+                               ByVal objSecurity As MfpData.Device.AdminSetting.Permanent.CSecurity, _
+                               Optional ByVal blnSmbFileSharing As Boolean = False, Optional ByVal blnBoxCountBelowLimit As Boolean = True)
             InitField(txtBoxID, objDefine.BoxID, PsaInputText.ControlType.Char, Nothing, objToolTip)
         End Sub
 

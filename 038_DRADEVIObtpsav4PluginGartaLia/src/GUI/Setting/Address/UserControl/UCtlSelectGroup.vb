@@ -1,5 +1,21 @@
+' Plug-ins 176, 171 and 035 compile this file too, with IT5PH42PLUGIN, ICARUSPH10PLUGIN or DENEBRENNEVOPH10PLUGIN defined: their names and device data are V6.1.3's, V6.5's and V7.1's (MfpData).
+#If IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#ElseIf ICARUSPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV42
+#End If
 
 Namespace GUI.Setting.Address.UserControl
     ''' <summary>
@@ -16,7 +32,7 @@ Namespace GUI.Setting.Address.UserControl
 
         Private mySelectGroupNo As String = ""
         Private myParameterInfo As CParameterInfo
-        Private myGroupAbbrCollection As DataObjectV42.Device.Address.CGroupAbbrCollection
+        Private myGroupAbbrCollection As MfpData.Device.Address.CGroupAbbrCollection
 
         Public Sub New()
             Me.Controls.AddRange(New Control() {lblTitleGroupNo, lblGroupNo, lblGroupName, btnBrowse_AcsD})
@@ -27,9 +43,13 @@ Namespace GUI.Setting.Address.UserControl
         End Sub
 
         ''' <summary>Shows the key's group (GroupAbbrNo) among the device's groups.</summary>
-        Public Sub ObjectToGUI(ByVal objAddressInfo As CAddressInfo, ByVal objParameterInfo As CParameterInfo, ByVal objDeviceInfo As DataObjectV42.CDevice)
+        Public Sub ObjectToGUI(ByVal objAddressInfo As CAddressInfo, ByVal objParameterInfo As CParameterInfo, ByVal objDeviceInfo As MfpData.CDevice, Optional ByVal blnVLAN As Boolean = False)
             myParameterInfo = objParameterInfo
             myGroupAbbrCollection = objDeviceInfo.DeviceData.Address.GroupAbbrCollection
+#If IT5PH42PLUGIN Or DENEBRENNEVOPH10PLUGIN Then
+            ' A key of the second network (VLAN) refers to that network's groups.
+            If blnVLAN Then myGroupAbbrCollection = objDeviceInfo.DeviceDataVLAN.Address.GroupAbbrCollection
+#End If
             mySelectGroupNo = objAddressInfo.GroupAbbrNo
             DispData()
         End Sub
@@ -41,7 +61,7 @@ Namespace GUI.Setting.Address.UserControl
         Private Sub DispData()
             lblGroupNo.Text = ""
             lblGroupName.Text = ""
-            For Each objGroup As DataObjectV42.Device.Address.CGroupAbbr In myGroupAbbrCollection
+            For Each objGroup As MfpData.Device.Address.CGroupAbbr In myGroupAbbrCollection
                 If objGroup.IsEntry AndAlso objGroup.GroupAbbrNo = mySelectGroupNo Then
                     lblGroupNo.Text = objGroup.DispGroupAbbrNo
                     lblGroupName.Text = objGroup.Name
@@ -55,7 +75,7 @@ Namespace GUI.Setting.Address.UserControl
             lstGroup.Columns.Add(CResource.GetResource("ListColumn_Select", "", ""), 80)
             lstGroup.Columns.Add(CResource.GetResource("ListColumn_GroupNo", "", ""), 80)
             lstGroup.Columns.Add(CResource.GetResource("ListColumn_GroupName", "", ""), 200)
-            For Each objGroup As DataObjectV42.Device.Address.CGroupAbbr In myGroupAbbrCollection
+            For Each objGroup As MfpData.Device.Address.CGroupAbbr In myGroupAbbrCollection
                 If objGroup.IsEntry Then
                     With lstGroup.Items.Add("")
                         .SubItems.Add(objGroup.DispGroupAbbrNo)

@@ -19,7 +19,7 @@ Partial Class UCtlEmail
     'メモ: 以下のプロシージャは Windows フォーム デザイナで必要です。
     'Windows フォーム デザイナを使用して変更できます。  
     'コード エディタを使って変更しないでください。
-    Friend WithEvents txtAddress As DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.GUI.UserComponent.PsaInputText
+    Friend WithEvents txtAddress As GUI.UserComponent.PsaInputText
     Friend WithEvents grpSMime As System.Windows.Forms.GroupBox
     Friend WithEvents lblSMimeStates As System.Windows.Forms.Label
     Friend WithEvents btnSMimeDelete_AcsD As System.Windows.Forms.Button
@@ -28,7 +28,7 @@ Partial Class UCtlEmail
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.grpSetting = New System.Windows.Forms.GroupBox()
-        Me.txtAddress = New DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.GUI.UserComponent.PsaInputText()
+        Me.txtAddress = New GUI.UserComponent.PsaInputText()
         Me.lblAddress_Acs = New System.Windows.Forms.Label()
         Me.grpSMime = New System.Windows.Forms.GroupBox()
         Me.lblSMimeStates = New System.Windows.Forms.Label()

@@ -1,11 +1,20 @@
+' Plug-ins 176 and 035 compile this file too, with IT5PH42PLUGIN or DENEBRENNEVOPH10PLUGIN defined: their device data are V6.1.3's and V7.1's (MfpData).
+#If IT5PH42PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
+#Else
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
+#End If
+
 Namespace GUI.Setting.Address.UserControl
 Public Class UCtlEmail
 
     '・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・
     ' メンバー変数
     '・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・
-    Private mySmimeSetting As New DataObjectV67.Device.Address.Parameter.CSMimeSetting
-    Private myOldSmimeSetting As New DataObjectV67.Device.Address.Parameter.CSMimeSetting
+    Private mySmimeSetting As New MfpData.Device.Address.Parameter.CSMimeSetting
+    Private myOldSmimeSetting As New MfpData.Device.Address.Parameter.CSMimeSetting
     Private myBlnPrg As Boolean = False
     Private myAdrNo As String = ""
     Private myMessageBox As Library.CMessageBox
@@ -36,12 +45,12 @@ Public Class UCtlEmail
     '　機能　：
     '　備考　：
     '・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・
-    Public Sub ObjectToGUI(ByVal objEmailMode As DataObjectV67.Device.Address.Parameter.CEmailMode, _
+    Public Sub ObjectToGUI(ByVal objEmailMode As MfpData.Device.Address.Parameter.CEmailMode, _
                            ByVal objSMime As Boolean, _
                            ByVal blnProgram As Boolean, _
-                           ByVal objSMimeSetting As DataObjectV67.Device.Address.Parameter.CSMimeSetting, _
+                           ByVal objSMimeSetting As MfpData.Device.Address.Parameter.CSMimeSetting, _
                            ByVal adrNo As String, _
-                           ByVal objOldSMimeSetting As DataObjectV67.Device.Address.Parameter.CSMimeSetting,
+                           ByVal objOldSMimeSetting As MfpData.Device.Address.Parameter.CSMimeSetting,
                            ByVal devDate As String)
         With objEmailMode
             txtAddress.Text = .ToInfo
@@ -70,8 +79,8 @@ Public Class UCtlEmail
     '　機能　：
     '　備考　：
     '・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・
-    Public Sub GUIToObject(ByRef objEmailMode As DataObjectV67.Device.Address.Parameter.CEmailMode, _
-                           ByRef objSMimeSetting As DataObjectV67.Device.Address.Parameter.CSMimeSetting, _
+    Public Sub GUIToObject(ByRef objEmailMode As MfpData.Device.Address.Parameter.CEmailMode, _
+                           ByRef objSMimeSetting As MfpData.Device.Address.Parameter.CSMimeSetting, _
                            ByRef smimeExit As Boolean)
         With objEmailMode
             .ToInfo = txtAddress.Text

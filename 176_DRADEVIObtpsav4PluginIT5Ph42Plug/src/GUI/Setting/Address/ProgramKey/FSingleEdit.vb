@@ -547,9 +547,9 @@ Public Class FSingleEdit
                 .ScanConfiguration.OriginalSize.Dimension.Y = "30"
 
                 ' Every branch sets PDF. Only IPAddressFax and SipFax keys on a model other than
-                ' bizhubC552 also have auto colour turned off and black forced.
+                ' a colour one also have auto colour turned off and black forced.
                 If .WhatIsMySendMode = SendModeType.IPAddressFax OrElse .WhatIsMySendMode = SendModeType.SipFax Then
-                    If .WhatIsMyTargetModel = TargetModelType.bizhubC552 Then
+                    If .WhatIsMyTargetModel = TargetModelType.Color Then
                         '>>>2011/11/07 導入評価No.24
                         .ScanConfiguration.FileFormat = "Pdf"
                         '<<<2011/11/07 導入評価No.24
@@ -903,7 +903,7 @@ Public Class FSingleEdit
         If myIsVLANCall = True Then
 
             For Each _Abbr As DataObjectV613.Device.Address.CAbbr In myDeviceInfo.DeviceDataVLAN.Address.AbbrCollection
-                If _Abbr.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Change Or _Abbr.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NoChange Then
+                If _Abbr.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified Or _Abbr.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     If _Abbr.SendConfiguration.AddressInfo.SendMode.Equals("Box") = True Then
                         If _Abbr.SendConfiguration.AddressInfo.BoxMode.IsGenFormatAutoCnv = True Then
                             BoxCount += 1
@@ -912,7 +912,7 @@ Public Class FSingleEdit
                 End If
             Next
             For Each _Program As DataObjectV613.Device.Address.CProgramKey In myDeviceInfo.DeviceDataVLAN.Address.ProgramKeyCollection
-                If _Program.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Change Or _Program.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NoChange Then
+                If _Program.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified Or _Program.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     If _Program.SendConfiguration.AddressInfo.SendMode.Equals("Box") = True Then
                         If _Program.SendConfiguration.AddressInfo.BoxMode.IsGenFormatAutoCnv = True Then
                             BoxCount += 1
@@ -925,7 +925,7 @@ Public Class FSingleEdit
             '>>> 2018/03/22 ログイン時ショートカット設定→保存ボックス　【NYCZ02UI-156】
             ''Vlan以外
             For Each _Abbr As DataObjectV613.Device.Address.CAbbr In myDeviceInfo.DeviceData.Address.AbbrCollection
-                If _Abbr.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Change Or _Abbr.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NoChange Then
+                If _Abbr.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified Or _Abbr.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     If _Abbr.SendConfiguration.AddressInfo.SendMode.Equals("Box") = True Then
                         If _Abbr.SendConfiguration.AddressInfo.BoxMode.IsGenFormatAutoCnv = True Then
                             BoxCount += 1
@@ -934,7 +934,7 @@ Public Class FSingleEdit
                 End If
             Next
             For Each _Program As DataObjectV613.Device.Address.CProgramKey In myDeviceInfo.DeviceData.Address.ProgramKeyCollection
-                If _Program.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Change Or _Program.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NoChange Then
+                If _Program.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified Or _Program.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     If _Program.SendConfiguration.AddressInfo.SendMode.Equals("Box") = True Then
                         If _Program.SendConfiguration.AddressInfo.BoxMode.IsGenFormatAutoCnv = True Then
                             BoxCount += 1
@@ -952,6 +952,66 @@ Public Class FSingleEdit
         Return False
     End Function
     '<<<  2019/04/25 保存ボックス件数の上限を300個に変更
+
+    ''' <summary>Every destination page fills the editor's page area; ChengePanelSetting shows one.</summary>
+    Private Sub InitPanel()
+        For Each objControl As Control In New Control() {ctlNoSetting, ctlFax, ctlSmb, ctlFtp, ctlBox, ctlEmail, _
+                                                         ctlIfax, ctlGroup, ctlAbbr, ctlIpAddFax, ctlSipFax, ctlWebDav}
+            SetPanelProperty(objControl)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Shows the key's destination in the page of its send mode, the counterpart of
+    ''' GUIToObject_AddressInfo.
+    ''' </summary>
+    Private Sub ObjectToGUI_AddressInfo()
+        With myEditProgramKey.SendConfiguration.AddressInfo
+            Select Case myEditProgramKey.WhatIsMySendMode()
+                Case SendModeType.Fax
+                    ctlFax.ObjectToGUI(.FaxMode, myEditProgramKey.FaxConfiguration.FaxCommonMode)
+                Case SendModeType.Smb
+                    ctlSmb.ObjectToGUI(.SmbMode)
+                Case SendModeType.Ftp
+                    ctlFtp.ObjectToGUI(.FtpServerMode)
+                Case SendModeType.Box
+                    ctlBox.ObjectToGUI(.BoxMode)
+                Case SendModeType.Email
+                    ctlEmail.ObjectToGUI(.EmailMode, False, True, .SmimeSetting, myEditProgramKey.KeyNo, _
+                                         myOriginalProgramKey.SendConfiguration.AddressInfo.SmimeSetting, myDevDate)
+                Case SendModeType.Ifax
+                    ctlIfax.ObjectToGUI(.IfaxMode, myEditProgramKey.FaxConfiguration.IfaxMode.Capability)
+                Case SendModeType.GroupAbbr
+                    ctlGroup.ObjectToGUI(myEditProgramKey.SendConfiguration.AddressInfo, myParameterInfo, myDeviceInfo, myIsVLANCall)
+                Case SendModeType.Abbr
+                    ctlAbbr.ObjectToGUI(myEditProgramKey.SendConfiguration.AddressInfo, myParameterInfo, myDeviceInfo, _
+                                        myEditProgramKey.WhatIsMySendGroup(), myEditProgramKey.WhatIsMyTargetModel(), myIsVLANCall)
+                Case SendModeType.SipFax
+                    ctlSipFax.ObjectToGUI(.SipFaxMode)
+                Case SendModeType.IPAddressFax
+                    ctlIpAddFax.ObjectToGUI(.IPAddressFaxMode)
+                Case SendModeType.WebDav
+                    ctlWebDav.ObjectToGUI(.WebDavMode)
+            End Select
+        End With
+    End Sub
+
+    ''' <summary>Shows the message of a failed check (its resource key) and returns to the page.</summary>
+    Private Sub SetFocusErrorControl(ByVal strErrorResource As String)
+        myMessageBox.ShowErrorMsg(strErrorResource, "")
+        txtName.Focus()
+    End Sub
+
+    ''' <summary>Shows who may refer to the key: a level or a group, with its number.</summary>
+    Private Sub dispReffer()
+        With myEditProgramKey.ReferLicence
+            If .UseReferLicence = "Group" Then
+                lblReferPermissionType.Text = CResource.GetResource("Referlicence_Name_Group", "", "") & " " & .ReferGroupNo
+            Else
+                lblReferPermissionType.Text = CResource.GetResource("Referlicence_Name_Level", "", "") & " " & .ReferPossibleLevel
+            End If
+        End With
+    End Sub
 
 #End Region
 

@@ -124,5 +124,12 @@ Public Class UCtlIfax
         UserComponent.CCheckBox.InitControl(Me.chkResolution_200_200, objToolTip)
         UserComponent.CCheckBox.InitControl(Me.chkResolution_200_100, objToolTip)
     End Sub
+
+    ''' <summary>Turns the capability groups (compression, paper, resolution) on or off.</summary>
+    Private Sub controlEnabled(ByVal blnEnabled As Boolean)
+        Me.grpCompression.Enabled = blnEnabled
+        Me.grpPaper.Enabled = blnEnabled
+        Me.grpResolution.Enabled = blnEnabled
+    End Sub
 End Class
 End Namespace

@@ -162,9 +162,8 @@ Public Class UCtlSelectDial
         ' fails, the Select Case ends and the function returns the default False.
         If objAbbr.IsEntry Then
             Select Case objAbbr.WhatIsMySendMode()
-                Case SendModeType.Fax, SendModeType.InternetFaxDest, SendModeType.Email, _
-                     SendModeType.SmbDest, SendModeType.FtpDest, SendModeType.Folder, _
-                     SendModeType.WSDDest, SendModeType.NCPDest
+                Case SendModeType.Fax, SendModeType.Ifax, SendModeType.Email, _
+                     SendModeType.Smb, SendModeType.Ftp, SendModeType.Box
                         Return True
                 Case SendModeType.IPAddressFAX
                     If myParameterInfo.IsSupportIPAddressFax(myDeviceInfo) Then
@@ -176,7 +175,7 @@ Public Class UCtlSelectDial
                         'VoIP対応装置
                         Return True
                     End If
-                Case SendModeType.WebDAVDest
+                Case SendModeType.WebDav
                     If myParameterInfo.IsSupportWebDAV(myDeviceInfo) Then
                         'WebDAV対応装置
                         Return True
