@@ -240,14 +240,9 @@ Public Class Plugin001Tests
         Assert.Equal({"Sales", "Support", "Accounts"}, Registered(backup.DeviceDataB02.Address.AbbrCollection))
     End Sub
 
-    <Fact>
-    Public Sub AuthSettingsOfABackupFileAreWrittenBackByTheAuthRestoreWizard()
-        Dim view As FDeviceView = Open(NewPlugin())
-        Dim backup As String = Path.Combine(m_Folder, "backup.bin")
-        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, view.TargetDeviceManagementInfo, backup, "backup-key"))
+    ''' <summary>File > Restore auth settings on the window's users page: the backup file, its key, then the wizard; the text of its last page.</summary>
+    Private Function RestoreAuthSettings(ByVal view As FDeviceView, ByVal backup As String) As String
         ShowFunction(view, CAmrPh10PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
-
-        ' The wizard's last page tells how the write to the device ended.
         Dim result As String = Nothing
         Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_6"), Sub(dialog)
                                                                                             TypeFileName(dialog, backup)
@@ -257,12 +252,35 @@ Public Class Plugin001Tests
                                                                                             Next
                                                                                         End Sub)
         Assert.Contains("AuthRestoreWizard", asked)
-        Assert.NotNull(result)
-        Assert.Equal("The auth settings were restored.", result)
+        Return result
+    End Function
 
-        ' The restore deleted the device's users and registered the backup's again.
-        Dim reopened As FDeviceView = Open(NewPlugin())
-        Assert.Equal({"alice", "bob"}, reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Where(Function(u) u.AuthUserSetting.UserType = "User").Select(Function(u) u.AuthUserSetting.UserName))
+    <Fact>
+    Public Sub AuthSettingsOfABackupFileAreWrittenBackByTheAuthRestoreWizard()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim backup As String = Path.Combine(m_Folder, "backup.bin")
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, view.TargetDeviceManagementInfo, backup, "backup-key"))
+        ' Another window on the device, opened before the first one changes it.
+        Dim other As FDeviceView = Open(NewPlugin())
+
+        ' The user renames bob and writes it.
+        Dim userView As Form = ShowFunction(view, CAmrPh10PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Dim list As ListView = Find(Of ListView)(userView, "lstUser")
+        list.SelectedItems.Clear()
+        list.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "bob").Selected = True
+        Answering(Sub() Find(Of Button)(userView, "btnEdit_AcsD").PerformClick(), Sub(dialog) If dialog.Name = "FEdit" Then Find(Of TextBox)(dialog, "txtUserName").Text = "robert")
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+        Dim userNames As Func(Of FDeviceView, IEnumerable(Of String)) = Function(v) v.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Where(Function(u) u.AuthUserSetting.UserType = "User").Select(Function(u) u.AuthUserSetting.UserName).ToList()
+        Assert.Equal({"alice", "robert"}, userNames(Open(NewPlugin())))
+
+        ' The other window read the device before that change: its restore is refused and leaves the device as it is.
+        Assert.Equal(Library.CResource.GetResource("Message_WriteError", "", ""), RestoreAuthSettings(other, backup))
+        Assert.Equal({"alice", "robert"}, userNames(Open(NewPlugin())))
+
+        ' The window that made it restores the backup: its users are written again, and twice in a row.
+        Assert.Equal("The auth settings were restored.", RestoreAuthSettings(view, backup))
+        Assert.Equal({"alice", "bob"}, userNames(Open(NewPlugin())))
+        Assert.Equal("The auth settings were restored.", RestoreAuthSettings(view, backup))
     End Sub
 
 End Class

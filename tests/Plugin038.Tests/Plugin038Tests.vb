@@ -277,6 +277,14 @@ Public Class Plugin038Tests
                                          End Sub
         Answering(Sub() ClickMenu(view, "MenuItem_0_4_3"), typeKey)
 
+        ' The user renames bob and writes it.
+        Dim userView As Form = ShowFunction(view, CGartaLiaTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Dim list As ListView = Find(Of ListView)(userView, "lstUser")
+        list.SelectedItems.Clear()
+        list.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Any(Function(s) s.Text = "bob")).Selected = True
+        Answering(Sub() Find(Of Button)(userView, "btnEdit_AcsD").PerformClick(), Sub(dialog) If dialog.Name = "FEdit" Then Find(Of TextBox)(dialog, "txtUserName").Text = "robert")
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
         ' File > Import > From a file (all) (on the address nodes): the file, its key, then the wizard's pages.
         ShowFunction(view, CGartaLiaTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
         Dim results As New List(Of String)
@@ -287,6 +295,8 @@ Public Class Plugin038Tests
                                                  End Sub)
         Assert.Equal({"FInputCryptoKey", "AuthRestoreWizard", "AuthRestoreWizard"}, asked.Skip(asked.IndexOf("FInputCryptoKey")))
         Assert.NotEqual(Library.CResource.GetResource("Message_WriteError", "", ""), Assert.Single(results))
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"alice", "bob"}, reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Where(Function(u) u.AuthUserSetting.UserType = "User").Select(Function(u) u.AuthUserSetting.UserName))
     End Sub
 
     <Fact>

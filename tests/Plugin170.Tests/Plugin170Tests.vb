@@ -291,16 +291,28 @@ Public Class Plugin170Tests
 
         ' File > Restore auth settings on the users page: the file, its key, then the wizard's confirm and result pages.
         ' The restore turns the device's auth off, deletes its users and tracks, then writes those of the file.
-        ShowFunction(view, CPelmeDorTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
-        Dim results As New List(Of String)
-        Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_6"),
-                                                 Sub(dialog)
-                                                     TypeFileName(dialog, backup)
-                                                     If dialog.Name = "FInputCryptoKey" Then Find(Of TextBox)(dialog, "txtPassword").Text = CryptoKey
-                                                     results.AddRange(dialog.Controls.Find("lblResult_No", True).Select(Function(c) c.Text))
-                                                 End Sub)
-        Assert.Equal({"FInputCryptoKey", "AuthRestoreWizard", "AuthRestoreWizard"}, asked.Skip(asked.IndexOf("FInputCryptoKey")))
-        Assert.NotEqual(Library.CResource.GetResource("Message_WriteError", "", ""), Assert.Single(results))
+        Dim restore As Func(Of String) = Function()
+                                             ShowFunction(view, CPelmeDorTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+                                             Dim results As New List(Of String)
+                                             Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_6"),
+                                                                                      Sub(dialog)
+                                                                                          TypeFileName(dialog, backup)
+                                                                                          If dialog.Name = "FInputCryptoKey" Then Find(Of TextBox)(dialog, "txtPassword").Text = CryptoKey
+                                                                                          results.AddRange(dialog.Controls.Find("lblResult_No", True).Select(Function(c) c.Text))
+                                                                                      End Sub)
+                                             Assert.Equal({"FInputCryptoKey", "AuthRestoreWizard", "AuthRestoreWizard"}, asked.Skip(asked.IndexOf("FInputCryptoKey")))
+                                             Return Assert.Single(results)
+                                         End Function
+        Assert.NotEqual(Library.CResource.GetResource("Message_WriteError", "", ""), restore())
+
+        ' Then the user renames bob, writes it, and restores the backup again in the same window.
+        Dim userView As Form = ShowFunction(view, CPelmeDorTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Dim list As ListView = Find(Of ListView)(userView, "lstUser")
+        list.SelectedItems.Clear()
+        list.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Any(Function(s) s.Text = "bob")).Selected = True
+        Answering(Sub() Find(Of Button)(userView, "btnEdit_AcsD").PerformClick(), Sub(dialog) If dialog.Name = "FEdit" Then Find(Of TextBox)(dialog, "txtUserName").Text = "robert")
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+        Assert.NotEqual(Library.CResource.GetResource("Message_WriteError", "", ""), restore())
 
         Dim restored As FDeviceView = Open(NewPlugin())
         Assert.Equal({"alice", "bob"}, restored.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Where(Function(u) u.AuthUserSetting.UserType = "User").Select(Function(u) u.AuthUserSetting.UserName))

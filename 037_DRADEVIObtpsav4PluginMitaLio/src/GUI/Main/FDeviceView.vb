@@ -349,6 +349,9 @@ Namespace GUI.Main
                 result = import.ExecuteImportAddress(device, Me.TargetDeviceManagementInfo, m_Plugin.HelpFolderPath, "")
             Else
                 result = import.ExecuteImportAuthSetting(device, Me.TargetDevice, Me.TargetDeviceManagementInfo, m_Plugin.HelpFolderPath)
+                ' The backup's settings stand over the device as this window read it, which the auth
+                ' restore checks the device against (DeviceDataB02).
+                If result Then device.DeviceDataB02 = Me.TargetDevice.DeviceDataB02.Copy
             End If
             If Not result Then Return
             Me.TargetDevice = device

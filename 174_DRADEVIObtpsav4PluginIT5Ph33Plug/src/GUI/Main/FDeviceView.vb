@@ -401,6 +401,9 @@ Namespace GUI.Main
                 End If
                 Return
             End If
+            ' The backup's settings are written over the device as this window read it, which the
+            ' restore checks the device against (DeviceDataB02).
+            device.DeviceDataB02 = Me.TargetDevice.DeviceDataB02.Copy
             Dim control As New AuthRestore.AuthRestoreControl(Me.TargetDeviceManagementInfo, device, Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath, import.bDeviceConflict, import.CanUseAuthDevice, False, False)
             If Not control.Execute() Then Return
             Me.TargetDeviceManagementInfo = control.ResultManagementInfo

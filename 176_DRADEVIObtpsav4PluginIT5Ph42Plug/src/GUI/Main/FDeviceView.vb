@@ -343,6 +343,9 @@ Namespace GUI.Main
                 done = import.ExecuteImportAddress(device, Me.TargetDeviceManagementInfo, m_Plugin.HelpFolderPath, "", False)
             Else
                 done = import.ExecuteImportAuthSetting(device, Me.TargetDevice, Me.TargetDeviceManagementInfo, m_Plugin.HelpFolderPath, False)
+                ' The backup's settings stand over the device as this window read it, which the auth
+                ' restore checks the device against (DeviceDataB02).
+                If done Then device.DeviceDataB02 = Me.TargetDevice.DeviceDataB02.Copy
             End If
             If done Then
                 Me.TargetDevice = device
