@@ -1,6 +1,7 @@
 // Stand-in for the AU-201 card reader's reading dialog (SecureICCardPlugin2.dll): no reader can be had here. The
 // callers (066's CICCardPlugin, 162's CAuthDevicePlugin_AU201) hand it their parameters in Tag (a Hashtable) and
-// read the result back from it: CardID (the card's ID, bytes), DetectCardType (the kind read) and StatusString.
+// read the result back from it: CardID (the card's ID, bytes), DetectCardType (the kind read), StatusString and
+// StatusCode (0 read, 902 no card read).
 // The card on the reader is the file that the environment variable PSA_CARDREADER_CARD names: its kind and its ID
 // in hexadecimal, e.g. "Felica 0123456789ABCDEF" (kinds as the reader names them: Felica, TypeA for MIFARE). A card
 // of a kind the caller asked for (CardType, or TypeA with WithTypeA) is read; without one the dialog waits for the
@@ -94,6 +95,7 @@ namespace DRADEVIO.bt.psda.Library.SecureICCardPlugin
             m_Poll.Stop();
             Hashtable parameters = Parameters;
             parameters["StatusString"] = status;
+            parameters["StatusCode"] = result == DialogResult.OK ? 0 : 902;
             Tag = parameters;
             DialogResult = result;
         }
