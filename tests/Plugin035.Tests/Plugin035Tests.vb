@@ -204,13 +204,20 @@ Public Class Plugin035Tests
     End Sub
 
     <Fact>
-    Public Sub LocalFileSavedAndOpenedAgainGivesTheSameData()
+    Public Sub LocalFileExportedFromTheWindowSavedAndOpenedAgainGivesTheSameData()
         Dim plugin As CDenebRENNEVOPh10Plugin = NewPlugin()
         Dim view As FDeviceView = Open(plugin)
-        Dim exported As String = Path.Combine(m_Folder, "exported.dat")
-        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, exported, CryptoKey))
+        ' File > Export, as the program's Device > Save as local file then takes the file.
+        Dim exported As String = Path.Combine(Path.GetTempPath(), "Plugin035Tests" & Guid.NewGuid().ToString("N") & ".bin")
+        m_Files.Add(exported)
+        Answering(Sub() ClickMenu(view, "MenuItem_0_4"), Sub(dialog) TypeFileName(dialog, exported))
 
         Assert.True(plugin.SaveLocalFile(exported, CryptoKey, Path.Combine(m_Folder, "saved.dat"), CryptoKey))
+        ' A file that holds another model (another plug-in's export) is refused.
+        Dim other As DRADEVIO.bt.psa.v4.BackupV71.CCommonBackupContainer = DRADEVIO.bt.psa.v4.BackupV71.CBackupDataFactory.LoadFromFileWithCrypto(exported, CryptoKey)
+        other.FileHeader.SysObjectID = "1.3.6.1.4.1.18334.1.1.1.2.1.170.1"
+        Assert.True(DRADEVIO.bt.psa.v4.BackupV71.CBackupDataFactory.SaveWithCryptoTo(other, exported, CryptoKey))
+        Assert.False(plugin.SaveLocalFile(exported, CryptoKey, Path.Combine(m_Folder, "other.dat"), CryptoKey))
         Dim opened As FDeviceView = Open(NewPlugin("saved.dat"))
         Assert.Equal({"Sales", "Support", "Accounts"}, Registered(opened.TargetDevice.DeviceData.Address.AbbrCollection))
         Assert.Equal(UserNames(view), UserNames(opened))

@@ -10,7 +10,8 @@ Namespace MainControl
     Partial Public Class CLocalFileConctol
 
         ''' <summary>
-        ''' Returns False when the source file cannot be loaded or its format version is not "4.0".
+        ''' Returns False when the source file cannot be loaded, its format version is not "4.0" or it
+        ''' holds another model than the device's.
         ''' Only the first entry of MfpDataList is edited.
         ''' </summary>
         Public Shared Function SaveLocalFile(ByVal loadFilename As String, ByVal loadCryptoKey As String, ByVal saveFileName As String, ByVal saveCryptoKey As String, _DeviceManagementInfo As DeviceManagement.CDeviceManagementInfo, ByVal helpFolderPath As String) As Boolean
@@ -62,8 +63,8 @@ Namespace MainControl
                     common.MfpDataList(0).IntegratedMfpData.Device.DeviceDataB02VLAN.Authentication.AuthSetting.AuthMode.DefaultAuthType = "Device"
                 End If
             End If
-            'ファイルフォマート検証
-            If common.FileHeader.FileFormatVersion.Equals("4.0") Then
+            'ファイルフォマート検証 (a file of another plug-in holds another model, whose data this one cannot read)
+            If common.FileHeader.FileFormatVersion.Equals("4.0") AndAlso common.FileHeader.SysObjectID = _DeviceManagementInfo.SysObjectId Then
 
                 Return CBackupDataFactory.SaveWithCryptoTo(common, saveFileName, saveCryptoKey)
             Else

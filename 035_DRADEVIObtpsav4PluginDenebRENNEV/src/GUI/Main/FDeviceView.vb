@@ -21,6 +21,7 @@ Namespace GUI.Main
         Friend mnuFileImport As New ToolStripMenuItem
         Friend WithEvents mnuFileImportFromFile As New ToolStripMenuItem
         Friend WithEvents mnuFileImportFromOldDeviceFile As New ToolStripMenuItem
+        Friend WithEvents mnuFileExport As New ToolStripMenuItem
         Friend WithEvents mnuAuthRestore As New ToolStripMenuItem
         Friend WithEvents mnuAuthModeChange As New ToolStripMenuItem
         Friend mnuEdit As New ToolStripMenuItem
@@ -71,6 +72,7 @@ Namespace GUI.Main
             AddMenu(mnuFile, mnuFileImport, "GUI.Main.FDeviceView.MenuItem_0_3")                      ' Import
             AddMenu(mnuFileImport, mnuFileImportFromFile, "GUI.Main.FDeviceView.MenuItem_0_3_0")       ' From a file
             AddMenu(mnuFileImport, mnuFileImportFromOldDeviceFile, "GUI.Main.FDeviceView.MenuItem_0_3_3") ' From an old device
+            AddMenu(mnuFile, mnuFileExport, "GUI.Main.FDeviceView.MenuItem_0_4")                      ' Export
             AddMenu(mnuFile, mnuAuthRestore, "GUI.Main.FDeviceView.MenuItem_0_6")                     ' Restore auth settings
             AddMenu(mnuFile, mnuAuthModeChange, "GUI.Main.FDeviceView.MenuItem_0_7")                  ' Change auth mode
             mnuFile.DropDownItems.Add(New ToolStripSeparator)
@@ -297,6 +299,20 @@ Namespace GUI.Main
             End If
             Return result
         End Function
+
+        ''' <summary>
+        ''' Saves the window's data as a backup file (*.bin) under the program's key, which Device > Save
+        ''' as local file keeps as the device's local file.
+        ''' </summary>
+        Private Sub Export(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExport.Click
+            Using dialog As New SaveFileDialog With {.Filter = Utility.CConst.MFP_FILE_FILTER, .DefaultExt = Utility.CConst.MFP_FILE_EXT}
+                If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+                If Not CLocalFileConctol.ExportToFile(Me.TargetDevice, Me.TargetDeviceManagementInfo, dialog.FileName, m_Plugin.CryptoKey) Then
+                    Dim msg As New CMessageBox(m_Plugin.MessageBoxTitle)
+                    msg.ShowErrorMsg("Message_WriteError", "")
+                End If
+            End Using
+        End Sub
 
         ''' <summary>
         ''' Takes the address book of a backup file (*.bin, asked with its crypto key) of this device
