@@ -16,6 +16,7 @@
 '     to 0; a message whose family has no element of its own uses the family whose List it names;
 '     with a Wrap attribute a Get returns them inside that element (OpenAPI 1.0's AbbrList).
 '     a Set of <F>List (AppReqSetAbbrList) adds the entries of its list element to family <F>;
+'     with a Max attribute the list takes no entry beyond that many, as a full device refuses it;
 ' A Set that carries a file stores the file with its payload; a Get of the same family whose
 ' fields all match those of a stored file returns the payload and the file.
 ' Login and ConfirmConnect check the administrator password of the data file, and so does
@@ -50,6 +51,7 @@ Public Class DeviceState
     Public Const DeviceLocked As String = "GeneralDeviceLocked"
     Public Const NotSupported As String = "GeneralNotSupported"
     Public Const NotFound As String = "GeneralNotFound"
+    Public Const ListFull As String = "GeneralOverMaxNumber"
     Private Const FILEID_LAST As String = "9999"
 
     ''' <summary>Request elements that steer a request and are not stored.</summary>
@@ -275,6 +277,9 @@ Public Class DeviceState
                 reply.Content.Add(MakeElement(keyName, TextOf(copy, keyName)))
                 Dim existing As XmlNode = FindEntry(group, keyName, TextOf(copy, keyName))
                 If existing Is Nothing Then
+                    If group.HasAttribute("Max") AndAlso group.SelectNodes(group.GetAttribute("List")).Count >= Integer.Parse(group.GetAttribute("Max")) Then
+                        Return Fault(ListFull, family & " holds " & group.GetAttribute("Max") & " entries, the most it takes.")
+                    End If
                     group.AppendChild(copy)
                 Else
                     group.ReplaceChild(copy, existing)

@@ -31,6 +31,8 @@ Namespace GUI
         ''' The device whose plugin window is open; NotifyChangeDeviceManagement writes into it.
         ''' </summary>
         Private m_OpenDevice As Bean
+        ''' <summary>Whether the plugin of the open device reported it (NotifyChangeDeviceManagement).</summary>
+        Private m_Reported As Boolean
 #End Region '変数
 
 #Region "Public Method"
@@ -87,6 +89,8 @@ Namespace GUI
         ''' Opens the device in the window of its plugin (notes: lock, configure the plugin,
         ''' confirm the administrator, show the plugin's form, unlock). False when it did not open.
         ''' A device kept as a local file has no administrator to confirm (the plugins refuse it).
+        ''' When its window closes, what the plugin's info holds is kept unless the plugin reported the
+        ''' device itself (the load's saved password, a super restore left pending).
         ''' </summary>
         Public Function OpenDevice(ByVal device As Bean, ByVal password As String) As Boolean
             Dim plugin As AbstractDevicePlugin = findPlugin(device)
@@ -103,6 +107,7 @@ Namespace GUI
             End If
             m_DeviceLockManager.LockDevice(lockObject)
             m_OpenDevice = device
+            m_Reported = False
             AddHandler plugin.OnChangeDeviceManagement, AddressOf plugin_ChangeDeviceManagement
             Try
                 Dim info As CDeviceManagementInfo = CConverter.BeanToDeviceManagement(device, m_DeviceListManager.DeviceList.IndexOf(device), plugin)
@@ -120,6 +125,7 @@ Namespace GUI
                     info = plugin.TargetDeviceManagementInfo
                     CObj(plugin).NotifyLastAccessDate(info)
                 End If
+                If Not m_Reported Then plugin_ChangeDeviceManagement(plugin.TargetDeviceManagementInfo.Copy())
                 Return True
             Finally
                 RemoveHandler plugin.OnChangeDeviceManagement, AddressOf plugin_ChangeDeviceManagement
@@ -347,6 +353,7 @@ Namespace GUI
         End Function
 
         Private Sub plugin_ChangeDeviceManagement(ByVal info As CDeviceManagementInfo)
+            m_Reported = True
             CConverter.DeviceManagementToBean(info, m_OpenDevice)
             saveDeviceList()
         End Sub
@@ -358,7 +365,15 @@ Namespace GUI
         Private Sub OpenMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles m_DeviceListView.ItemActivate
             Dim device As Bean = selectedDevice()
             If device Is Nothing Then Return
-            Dim password As String = If(Boolean.TrueString.Equals(device.GetValueAsString("IsLocalFileManagement")), "", FDeviceEdit.AskPassword(Me))
+            ' A password that the device's plugin saved (its load's Save box) is not asked for again.
+            Dim password As String
+            If Boolean.TrueString.Equals(device.GetValueAsString("IsLocalFileManagement")) Then
+                password = ""
+            ElseIf Boolean.TrueString.Equals(device.GetValueAsString("SavePassword")) Then
+                password = device.GetValueAsString("Password")
+            Else
+                password = FDeviceEdit.AskPassword(Me)
+            End If
             If password IsNot Nothing Then OpenDevice(device, password)
         End Sub
 

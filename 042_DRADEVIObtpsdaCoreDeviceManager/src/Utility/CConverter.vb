@@ -45,6 +45,16 @@ Namespace Utility
             info.MarketArea = device.GetValueAsString("MarketArea")
             info.IsLocalFileManagement = Boolean.TrueString.Equals(device.GetValueAsString("IsLocalFileManagement"))
             info.LocalFileName = device.GetValueAsString("LocalFileName")
+            ' What the plugin reported for the device: the saved administrator password, the OpenAPI
+            ' settings and a pending super restore.
+            info.AdminInfo.SavePassword = Boolean.TrueString.Equals(device.GetValueAsString("SavePassword"))
+            info.AdminInfo.Password = If(device.GetValueAsString("Password"), "")
+            info.OpenApiInfo.ConfirmedSsl = Boolean.TrueString.Equals(device.GetValueAsString("ConfirmedSsl"))
+            info.OpenApiInfo.OpenApiUserName = If(device.GetValueAsString("OpenApiUserName"), "")
+            info.OpenApiInfo.OpenApiPassword = If(device.GetValueAsString("OpenApiPassword"), "")
+            info.OpenApiInfo.SaveOpenApiUserPassword = Boolean.TrueString.Equals(device.GetValueAsString("SaveOpenApiUserPassword"))
+            info.SuperRestoreInfo.Enable = Boolean.TrueString.Equals(device.GetValueAsString("SuperRestoreEnable"))
+            info.SuperRestoreInfo.FileName = If(device.GetValueAsString("SuperRestoreFileName"), "")
             For Each func As CEnumDefine.EFunction In [Enum].GetValues(GetType(CEnumDefine.EFunction)).Cast(Of CEnumDefine.EFunction)().Distinct()
                 info.LoadConfigList.Add(New PluginDeviceManagement.CLoadConfig(func) With {.CanOperate = plugin.CanOperateFunctionEx(func, info.SysObjectId) OrElse plugin.CanOperateFunction(func, info.SysObjectId)})
                 info.AccessPermissionList.Add(New PluginDeviceManagement.CAccessPermission(func, True))
@@ -63,6 +73,14 @@ Namespace Utility
             device.SetValue("SysObjectId", info.SysObjectId)
             device.SetValue("FWVersion", info.FWVersion)
             device.SetValue("MarketArea", info.MarketArea)
+            device.SetValue("SavePassword", info.AdminInfo.SavePassword)
+            device.SetValue("Password", info.AdminInfo.Password)
+            device.SetValue("ConfirmedSsl", info.OpenApiInfo.ConfirmedSsl)
+            device.SetValue("OpenApiUserName", info.OpenApiInfo.OpenApiUserName)
+            device.SetValue("OpenApiPassword", info.OpenApiInfo.OpenApiPassword)
+            device.SetValue("SaveOpenApiUserPassword", info.OpenApiInfo.SaveOpenApiUserPassword)
+            device.SetValue("SuperRestoreEnable", info.SuperRestoreInfo.Enable)
+            device.SetValue("SuperRestoreFileName", info.SuperRestoreInfo.FileName)
         End Sub
     End Class
 End Namespace

@@ -1,5 +1,13 @@
 ' Plug-ins 176 and 171 compile this file too, with IT5PH42PLUGIN or ICARUSPH10PLUGIN defined: their loads name it under GUI.Main.SuperRestore.
+' 172, 037 and 169 compile it as well; the SdkLibs of 172 and 037 hold no super restore sequence, and 169's load uses its own control.
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+#If IT5PH42PLUGIN Then
+Imports SdkLib = DRADEVIO.bt.psa.v4.SdkLibV613
+#ElseIf ICARUSPH10PLUGIN Then
+Imports SdkLib = DRADEVIO.bt.psa.v4.SdkLibV65
+#ElseIf IOPPH20PLUGIN Then
+Imports SdkLib = DRADEVIO.bt.psa.v4.SdkLibV34
+#End If
 
 #If IT5PH42PLUGIN OrElse ICARUSPH10PLUGIN Then
 Namespace GUI.Main.SuperRestore
@@ -9,16 +17,20 @@ Namespace MainControl.SuperRestore
     ''' <summary>
     ''' The step before the first load of a device whose management info asks for a super restore
     ''' (writing a saved file back to the device). Init finds and reads the saved file; Execute
-    ''' hands the device on to the restore, so the editing window is not opened.
+    ''' writes its authentication data back through the SdkLib's CSuperRestoreSequence.
     ''' </summary>
     Public Class CSuperRestoreControl
 
         Private myLogFolderPath As String
+        Private myDataFolderPath As String
         Private myHelpFolderPath As String
+        Private myFileName As String
+        Private myCryptoKey As String
 
         Public Sub New(ByVal objDeviceManagementInfo As CDeviceManagementInfo, ByVal strLogFolderPath As String, ByVal strDataFolderPath As String, ByVal strHelpFolderPath As String)
             Me.DeviceManagementInfo = objDeviceManagementInfo
             myLogFolderPath = strLogFolderPath
+            myDataFolderPath = strDataFolderPath
             myHelpFolderPath = strHelpFolderPath
         End Sub
 
@@ -36,6 +48,8 @@ Namespace MainControl.SuperRestore
             If Not System.IO.File.Exists(strFile) Then
                 Return False
             End If
+            myFileName = strFile
+            myCryptoKey = strCryptoKey
             Try
                 Return CLocalFileConctol.GetDeviceData(strFile, strCryptoKey) IsNot Nothing
             Catch ex As Exception
@@ -44,9 +58,27 @@ Namespace MainControl.SuperRestore
         End Function
 
         ''' <summary>
-        ''' Goes on to the restore: SuperRestoreInfo stays enabled, so the caller opens no window.
+        ''' Writes the saved data back (the sequence shown in the SdkLib's progress dialog). After a
+        ''' restore that ended well the management info no longer asks for one; False when it did not.
+        ''' Without a sequence it goes on to the restore: SuperRestoreInfo stays enabled, so the caller
+        ''' opens no window.
         ''' </summary>
         Public Function Execute() As Boolean
+#If IT5PH42PLUGIN OrElse ICARUSPH10PLUGIN OrElse IOPPH20PLUGIN Then
+            Dim sequence As New SdkLib.ComSequence.CSuperRestoreSequence(myLogFolderPath, "SuperRestore.log", myDataFolderPath)
+            sequence.Device = CLocalFileConctol.GetDeviceData(myFileName, myCryptoKey)
+            sequence.DeviceManagementInfo = Me.DeviceManagementInfo
+            Using progress As New SdkLib.Gui.FCommonProgress
+                progress.ComExecutable = sequence
+                progress.ShowDialog(System.Windows.Forms.Form.ActiveForm)
+            End Using
+            If Not sequence.ExecuteResult Then
+                Return False
+            End If
+            Me.DeviceManagementInfo = sequence.DeviceManagementInfo
+            Me.DeviceManagementInfo.SuperRestoreInfo.Enable = False
+            Me.DeviceManagementInfo.SuperRestoreInfo.FileName = ""
+#End If
             Return True
         End Function
 
