@@ -40,11 +40,10 @@ Public Class Plugin037Tests
     Private Function NewPlugin(Optional ByVal localFileName As String = Nothing) As CMitaLio
         Dim plugin As New CMitaLio With {.DataFolderPath = m_Folder & Path.DirectorySeparatorChar, .LogFolderPath = m_Folder, .HelpFolderPath = m_Folder, .CryptoKey = CryptoKey, .MessageBoxTitle = "Plugin037Tests"}
         Dim dmi As New CDeviceManagementInfo With {.HostAddress = "127.0.0.1:" & m_Device.Port, .RegisterName = "stand-in"}
-        ' The address book and the users and tracks (Authority) are read, nothing else.
+        ' As 042's device list gives it (CConverter.BeanToDeviceManagement): every function, loaded by default.
         For Each func As PluginDefine.CEnumDefine.EFunction In [Enum].GetValues(GetType(PluginDefine.CEnumDefine.EFunction)).Cast(Of PluginDefine.CEnumDefine.EFunction).Distinct()
-            Dim config As New CLoadConfig(func)
-            config.DoLoad = (func = PluginDefine.CEnumDefine.EFunction.AddressBook OrElse func = PluginDefine.CEnumDefine.EFunction.Authority)
-            dmi.LoadConfigList.Add(config)
+            dmi.LoadConfigList.Add(New CLoadConfig(func) With {.CanOperate = plugin.CanOperateFunctionEx(func, dmi.SysObjectId) OrElse plugin.CanOperateFunction(func, dmi.SysObjectId)})
+            dmi.AccessPermissionList.Add(New CAccessPermission(func, True))
         Next
         If localFileName IsNot Nothing Then
             dmi.IsLocalFileManagement = True
@@ -130,14 +129,12 @@ Public Class Plugin037Tests
 
     <Fact>
     Public Sub AuthRestoreWritesTheAuthSettingsBackToTheDevice()
-        ' Account tracks on a device with a hard disk, which the menu item needs; the track counters
-        ' a restore writes back are kept apart.
+        ' The device's users with account tracks, on a device with a hard disk, which the menu item
+        ' needs; the user boxes and track counters a restore writes back are kept apart.
         m_Device.Stop()
         Dim data As New Xml.XmlDocument
         data.Load(Path.Combine(m_Folder, "device.xml"))
         data.SelectSingleNode("//Option/Hdd/Installed").InnerText = "true"
-        data.SelectSingleNode("//AuthSetting/AuthMode/AuthType").InnerText = "None"
-        data.SelectSingleNode("//AuthSetting/TrackMode/TrackType").InnerText = "AccountPassword"
         Dim boxes As Xml.XmlElement = data.CreateElement("UserBoxList")
         boxes.SetAttribute("List", "BoxInfo")
         boxes.SetAttribute("Key", "BoxID")
@@ -149,11 +146,20 @@ Public Class Plugin037Tests
 
         Dim view As FDeviceView = Open(NewPlugin())
         ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
-        Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_6"))
+        ' The confirm page names the device's mode, the last page tells how the write ended.
+        Dim texts As New List(Of String)
+        Dim asked As List(Of String) = Answering(Sub() ClickMenu(view, "MenuItem_0_6"),
+                                                 Sub(dialog)
+                                                     texts.AddRange(dialog.Controls.Find("lstRestoreData", True).Cast(Of ListView).SelectMany(Function(l) l.Items.Cast(Of ListViewItem)).Take(1).Select(Function(i) i.SubItems(1).Text))
+                                                     texts.AddRange(dialog.Controls.Find("lblResult_No", True).Select(Function(c) c.Text))
+                                                 End Sub)
         Assert.Contains("AuthRestoreWizard", asked)
+        Assert.Equal("UserAuthAndTrack", texts.First())
+        Assert.NotEqual(Library.CResource.GetResource("Message_WriteError", "", ""), texts.Last())
 
-        ' The restore deleted the device's tracks and registered the window's again.
+        ' The restore deleted the device's users and tracks and registered the window's again.
         Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"alice", "bob"}, reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Where(Function(u) u.AuthUserSetting.UserType = "User").Select(Function(u) u.AuthUserSetting.UserName))
         Assert.Equal({"Office", "Lab"}, reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Where(Function(t) t.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(t) t.TrackSetting.TrackName))
     End Sub
 

@@ -67,9 +67,9 @@ Namespace MainControl
             result = New DeviceManagement.CAccessPermissionCollection
 
             For cnt As Integer = 0 To sourceList.Count - 1
+                ' Only the functions that both enums name are kept, as in the load settings below (the host names more).
+                If Not [Enum].IsDefined(GetType(DeviceManagement.CEnumDefine.EFunction), sourceList.Item(cnt).FunctionKind.ToString) Then Continue For
                 accessPermission = New DeviceManagement.CAccessPermission
-                ' If the backup enum lacks a member with this name, Enum.Parse throws
-                ' ArgumentException and the whole conversion fails.
                 accessPermission.FunctionKind = CType([Enum].Parse(GetType(DeviceManagement.CEnumDefine.EFunction), sourceList.Item(cnt).FunctionKind.ToString), DeviceManagement.CEnumDefine.EFunction)
                 accessPermission.HavePermission = sourceList.Item(cnt).HavePermission
                 result.Add(accessPermission)

@@ -65,10 +65,11 @@ Namespace SdkLibV401.ComSequence
 			Dim targetList As New DRADEVIO.bt.psa.v4.BackupV401.MfpData.DeviceManagement.CAccessPermissionCollection
 
 			For i As Integer = 0 To sourceList.Count - 1
+				' The program passes a permission for every function; BackupV401 names fewer, and the others have no place here.
+				If Not [Enum].IsDefined(GetType(DRADEVIO.bt.psa.v4.BackupV401.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList(i).FunctionKind.ToString) Then Continue For
 				Dim targetCollection As New DRADEVIO.bt.psa.v4.BackupV401.MfpData.DeviceManagement.CAccessPermission
 				' Maps by enum member name, not by number, so values survive even if the two enums
-				' order members differently. A name absent from the backup enum makes Enum.Parse
-				' throw ArgumentException and stops the whole conversion.
+				' order members differently.
 				targetCollection.FunctionKind = [Enum].Parse(GetType(DRADEVIO.bt.psa.v4.BackupV401.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList(i).FunctionKind.ToString)
 				targetCollection.HavePermission = sourceList(i).HavePermission
 				targetList.Add(targetCollection)
