@@ -33,9 +33,10 @@ Namespace GUI.UserComponent
             CT_6
             CT_7
             CT_8
-            ' The name box of a program key, as plug-ins 176 and 035 call it.
+            ' The name box of a program key, as plug-ins 176 and 035 call it, and 171's I-fax address.
             UnderLine
             TYPE_TEXT
+            PsaLabelAndText
         End Enum
 
         Friend WithEvents txtData As New TextBox With {.Name = "txtData", .Dock = DockStyle.Fill}

@@ -202,6 +202,7 @@ Namespace GUI.Main
                      CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressRootType, _
                      CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, _
                      CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressGroupType, _
+                     CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressProgramType, _
                      CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressTextType, _
                      CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressPageName, _
                      CIcarusPh10PluginTypes.FunctionTreeNodeType.BoxList
@@ -228,6 +229,8 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpAbbrSetting(info, device, m_ParameterInfo)
                 Case CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressGroupType
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
+                Case CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressProgramType
+                    Return New MdiChild.AddressSetting.MfpProgramKeySetting(info, device, m_ParameterInfo)
                 Case CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressTextType
                     Return New MdiChild.AddressSetting.MFPTextSetting(info, device, m_ParameterInfo)
                 Case CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressPageName

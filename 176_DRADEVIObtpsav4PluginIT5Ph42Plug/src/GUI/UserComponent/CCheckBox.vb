@@ -7,6 +7,10 @@ Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 #ElseIf IOPPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
+#ElseIf ICARUSPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 #End If

@@ -156,6 +156,13 @@ Namespace GUI.Setting.Address.UserControl
             End With
         End Sub
 
+        ''' <summary>Turns the capability groups (compression, paper, resolution) on or off.</summary>
+        Private Sub controlEnabled(ByVal blnEnabled As Boolean)
+            Me.grpCompression.Enabled = blnEnabled
+            Me.grpPaper.Enabled = blnEnabled
+            Me.grpResolution.Enabled = blnEnabled
+        End Sub
+
 #End Region
 
 

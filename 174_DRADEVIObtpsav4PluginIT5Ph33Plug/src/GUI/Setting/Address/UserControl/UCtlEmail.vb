@@ -1,6 +1,8 @@
-' Plug-ins 176 and 035 compile this file too, with IT5PH42PLUGIN or DENEBRENNEVOPH10PLUGIN defined: their device data are V6.1.3's and V7.1's (MfpData).
+' Plug-ins 176, 171 and 035 compile this file too, with IT5PH42PLUGIN, ICARUSPH10PLUGIN or DENEBRENNEVOPH10PLUGIN defined: their device data are V6.1.3's, V6.5's and V7.1's (MfpData).
 #If IT5PH42PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#ElseIf ICARUSPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
 #ElseIf DENEBRENNEVOPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
 #Else

@@ -1,3 +1,18 @@
+' Plug-in 171 compiles this file too, with ICARUSPH10PLUGIN defined: its names and device data are V6.5's (MfpData).
+#If ICARUSPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
+Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.Setting.Address.UserControl
+Imports DRADEVIO.bt.psa.v4.DataObjectV65
+Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine
+Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Define.Objects
+Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.UserComponent
+Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Define.Validater
+Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.Setting.Address.ProgramKey.Detail
+Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Define.Objects.Defines.Parameter
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.GUI.Setting.Address.UserControl
 Imports DRADEVIO.bt.psa.v4.DataObjectV613
@@ -9,6 +24,8 @@ Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.GUI.UserComponent
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Define.Validater
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.GUI.Setting.Address.ProgramKey.Detail
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Define.Objects.Defines.Parameter
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#End If
 
 Namespace GUI.Setting.Address.ProgramKey
 
@@ -633,6 +650,7 @@ Public Class FSingleEdit
 
         ' A call from the VLAN side reads the page settings from DeviceDataB02VLAN. Otherwise the
         ' same rule runs against DeviceDataB02.
+#If Not ICARUSPH10PLUGIN Then
         If myIsVLANCall Then
 
             If Not String.IsNullOrEmpty(myDeviceInfo.DeviceDataB02VLAN.Address.ProgramPageNameInf.ProgramKeyPerPage) AndAlso _
@@ -664,6 +682,7 @@ Public Class FSingleEdit
                 End If
             End If
         Else
+#End If
             If Not String.IsNullOrEmpty(myDeviceInfo.DeviceDataB02.Address.ProgramPageNameInf.ProgramKeyPerPage) AndAlso _
             Not String.IsNullOrEmpty(myEditProgramKey.KeyNo) AndAlso IsNumeric(myEditProgramKey.KeyNo) Then
 
@@ -685,7 +704,9 @@ Public Class FSingleEdit
                     Return
                 End If
             End If
+#If Not ICARUSPH10PLUGIN Then
         End If
+#End If
     End Sub
 
     Private Function IsDataEdited(ByVal strSendGroup As String, ByVal strSendMode As String) As Boolean
@@ -702,7 +723,11 @@ Public Class FSingleEdit
         GUIToObject_Header(tEditProgramKey, txtName.Text, strSendGroup, strSendMode)
         GUIToObject_AddressInfo(tEditProgramKey)
         '初期値を更新
+#If ICARUSPH10PLUGIN Then
+        Utility.CProgramKey.SettingDefault(tInitProgramKey)
+#Else
         Utility.CProgramKey.SettingDefault(tInitProgramKey, myDeviceInfo.IsA4Device())
+#End If
 
         With tInitProgramKey
             .SendConfiguration.SendGroup = tEditProgramKey.SendConfiguration.SendGroup
@@ -808,8 +833,13 @@ Public Class FSingleEdit
 
         ' Both the edit and the original key are reset, so a later comparison between them starts
         ' from the same defaults.
+#If ICARUSPH10PLUGIN Then
+        Utility.CProgramKey.SettingDefault(myEditProgramKey)
+        Utility.CProgramKey.SettingDefault(myOriginalProgramKey)
+#Else
         Utility.CProgramKey.SettingDefault(myEditProgramKey, myDeviceInfo.IsA4Device())
         Utility.CProgramKey.SettingDefault(myOriginalProgramKey, myDeviceInfo.IsA4Device())
+#End If
 
     End Sub
     Private Sub DispInitData()
@@ -900,10 +930,11 @@ Public Class FSingleEdit
         Next
         '>>> 2018/03/22 ログイン時ショートカット設定→保存ボックス　【NYCZ02UI-156】
         ''Vlan時
+#If Not ICARUSPH10PLUGIN Then
         If myIsVLANCall = True Then
 
-            For Each _Abbr As DataObjectV613.Device.Address.CAbbr In myDeviceInfo.DeviceDataVLAN.Address.AbbrCollection
-                If _Abbr.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified Or _Abbr.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered Then
+            For Each _Abbr As MfpData.Device.Address.CAbbr In myDeviceInfo.DeviceDataVLAN.Address.AbbrCollection
+                If _Abbr.EditFlag = MfpData.Device.Common.CEnumDefine.EEditFlag.Modified Or _Abbr.EditFlag = MfpData.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     If _Abbr.SendConfiguration.AddressInfo.SendMode.Equals("Box") = True Then
                         If _Abbr.SendConfiguration.AddressInfo.BoxMode.IsGenFormatAutoCnv = True Then
                             BoxCount += 1
@@ -911,8 +942,8 @@ Public Class FSingleEdit
                     End If
                 End If
             Next
-            For Each _Program As DataObjectV613.Device.Address.CProgramKey In myDeviceInfo.DeviceDataVLAN.Address.ProgramKeyCollection
-                If _Program.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified Or _Program.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered Then
+            For Each _Program As MfpData.Device.Address.CProgramKey In myDeviceInfo.DeviceDataVLAN.Address.ProgramKeyCollection
+                If _Program.EditFlag = MfpData.Device.Common.CEnumDefine.EEditFlag.Modified Or _Program.EditFlag = MfpData.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     If _Program.SendConfiguration.AddressInfo.SendMode.Equals("Box") = True Then
                         If _Program.SendConfiguration.AddressInfo.BoxMode.IsGenFormatAutoCnv = True Then
                             BoxCount += 1
@@ -922,10 +953,11 @@ Public Class FSingleEdit
             Next
             '<<< 2018/03/22 ログイン時ショートカット設定→保存ボックス　【NYCZ02UI-156】
         Else
+#End If
             '>>> 2018/03/22 ログイン時ショートカット設定→保存ボックス　【NYCZ02UI-156】
             ''Vlan以外
-            For Each _Abbr As DataObjectV613.Device.Address.CAbbr In myDeviceInfo.DeviceData.Address.AbbrCollection
-                If _Abbr.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified Or _Abbr.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered Then
+            For Each _Abbr As MfpData.Device.Address.CAbbr In myDeviceInfo.DeviceData.Address.AbbrCollection
+                If _Abbr.EditFlag = MfpData.Device.Common.CEnumDefine.EEditFlag.Modified Or _Abbr.EditFlag = MfpData.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     If _Abbr.SendConfiguration.AddressInfo.SendMode.Equals("Box") = True Then
                         If _Abbr.SendConfiguration.AddressInfo.BoxMode.IsGenFormatAutoCnv = True Then
                             BoxCount += 1
@@ -933,8 +965,8 @@ Public Class FSingleEdit
                     End If
                 End If
             Next
-            For Each _Program As DataObjectV613.Device.Address.CProgramKey In myDeviceInfo.DeviceData.Address.ProgramKeyCollection
-                If _Program.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified Or _Program.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered Then
+            For Each _Program As MfpData.Device.Address.CProgramKey In myDeviceInfo.DeviceData.Address.ProgramKeyCollection
+                If _Program.EditFlag = MfpData.Device.Common.CEnumDefine.EEditFlag.Modified Or _Program.EditFlag = MfpData.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     If _Program.SendConfiguration.AddressInfo.SendMode.Equals("Box") = True Then
                         If _Program.SendConfiguration.AddressInfo.BoxMode.IsGenFormatAutoCnv = True Then
                             BoxCount += 1
@@ -943,7 +975,9 @@ Public Class FSingleEdit
                 End If
             Next
             '<<< 2018/03/22 ログイン時ショートカット設定→保存ボックス　【NYCZ02UI-156】
+#If Not ICARUSPH10PLUGIN Then
         End If
+#End If
         ' At 300 or more the box control is told that no further auto-converting box may be
         ' chosen.
         If BoxCount < 300 Then
@@ -984,8 +1018,13 @@ Public Class FSingleEdit
                 Case SendModeType.GroupAbbr
                     ctlGroup.ObjectToGUI(myEditProgramKey.SendConfiguration.AddressInfo, myParameterInfo, myDeviceInfo, myIsVLANCall)
                 Case SendModeType.Abbr
+#If ICARUSPH10PLUGIN Then
+                    ctlAbbr.ObjectToGUI(myEditProgramKey.SendConfiguration.AddressInfo, myParameterInfo, myDeviceInfo, _
+                                        myEditProgramKey.WhatIsMySendGroup(), myEditProgramKey.WhatIsMyTargetModel())
+#Else
                     ctlAbbr.ObjectToGUI(myEditProgramKey.SendConfiguration.AddressInfo, myParameterInfo, myDeviceInfo, _
                                         myEditProgramKey.WhatIsMySendGroup(), myEditProgramKey.WhatIsMyTargetModel(), myIsVLANCall)
+#End If
                 Case SendModeType.SipFax
                     ctlSipFax.ObjectToGUI(.SipFaxMode)
                 Case SendModeType.IPAddressFax
