@@ -264,6 +264,8 @@ Public Class Plugin169Tests
         ' A title row, then a row for each registered entry, its name first.
         Dim rows As String() = IO.File.ReadAllLines(file, System.Text.Encoding.Default)
         Assert.Equal({"Sales", "Support", "Accounts"}, rows.Skip(1).Select(Function(r) r.Split(ControlChars.Tab)(0)))
+        ' The message that tells the file is written has its text.
+        Assert.NotEmpty(Library.CResource.GetResource("Message_CompleteCreateTabTextFile"))
     End Sub
 
     <Fact>
@@ -398,6 +400,8 @@ Public Class Plugin169Tests
         Dim users As IEnumerable(Of CUserInfo) = view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo)
         Dim found As String() = {"Albert Sato", "Alice Tanaka", "Bob Suzuki"}
         Assert.Equal(found, users.Where(Function(u) u.EditFlag = CEnumDefine.EEditFlag.Appended).Select(Function(u) u.AuthUserSetting.UserName).OrderBy(Function(n) n))
+        ' Each with the mail the directory gives it (the search page's mail column).
+        Assert.Equal("albert@psa.test", users.Single(Function(u) u.AuthUserSetting.UserName = "Albert Sato").AuthUserSetting.Address)
         Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
         Dim reopened As FDeviceView = Open(NewPlugin())
         Assert.Equal({"alice", "bob"}.Concat(found), reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName).Where(Function(n) n <> ""))

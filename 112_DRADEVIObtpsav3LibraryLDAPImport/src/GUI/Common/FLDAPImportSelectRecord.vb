@@ -539,6 +539,8 @@ Namespace GUI.Common
                                 If myTrackIndex <> -1 Then
                                     myUserArray.AuthUserSetting.TrackName = Me.lstData.Items(i).SubItems(myTrackIndex).Text
                                 End If
+                                ' The mail column, which the user name index above points at.
+                                myUserArray.AuthUserSetting.Address = Me.lstData.Items(i).SubItems(myUserNameIndex).Text
                                 .Result.DataObject.DeviceData.Authentication.UserCollection.Add(myUserArray)
 
                             End If
