@@ -148,6 +148,13 @@ Public Class Plugin001Tests
     End Sub
 
     <Fact>
+    Public Sub AddressBookRootPageOpens()
+        Dim view As FDeviceView = Open(NewPlugin())
+
+        Assert.True(ShowFunction(view, CAmrPh10PluginTypes.FunctionTreeNodeType.AddressRootType, "MfpAddressInfo").Visible)
+    End Sub
+
+    <Fact>
     Public Sub WrongAdminPasswordIsRefused()
         Dim plugin As CAmrPh10Plugin = NewPlugin()
         Dim confirmed As Boolean = True

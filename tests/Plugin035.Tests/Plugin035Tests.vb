@@ -157,6 +157,15 @@ Public Class Plugin035Tests
     End Sub
 
     <Fact>
+    Public Sub SystemInfoPageAndTheUsersListColumnsOpen()
+        Dim view As FDeviceView = Open(NewPlugin())
+
+        Assert.True(ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.DeviceSystemType, "MfpDeviceInfo").Visible)
+        Dim userView As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Assert.Equal({"FListColumnSetting"}, Answering(Sub() Find(Of Button)(userView, "btnListColumnSetting_AcsD").PerformClick()))
+    End Sub
+
+    <Fact>
     Public Sub WrongAdminPasswordIsRefused()
         Dim plugin As CDenebRENNEVOPh10Plugin = NewPlugin()
         Dim confirmed As Boolean = True

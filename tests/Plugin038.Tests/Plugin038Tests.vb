@@ -154,6 +154,17 @@ Public Class Plugin038Tests
     End Sub
 
     <Fact>
+    Public Sub UsersAndTracksListColumnsOpen()
+        Dim view As FDeviceView = Open(NewPlugin())
+
+        For Each page As KeyValuePair(Of CGartaLiaTypes.FunctionTreeNodeType, String) In {New KeyValuePair(Of CGartaLiaTypes.FunctionTreeNodeType, String)(CGartaLiaTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting"),
+                                                                                          New KeyValuePair(Of CGartaLiaTypes.FunctionTreeNodeType, String)(CGartaLiaTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")}
+            Dim pageView As Form = ShowFunction(view, page.Key, page.Value)
+            Assert.Equal({"FListColumnSetting"}, Answering(Sub() Find(Of Button)(pageView, "btnListColumnSetting_AcsD").PerformClick()))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub WrongAdminPasswordIsRefused()
         Dim plugin As CGartaLia = NewPlugin()
         Dim confirmed As Boolean = True

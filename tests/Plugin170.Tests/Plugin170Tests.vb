@@ -165,6 +165,13 @@ Public Class Plugin170Tests
     End Sub
 
     <Fact>
+    Public Sub TracksPageOpens()
+        Dim view As FDeviceView = Open(NewPlugin())
+
+        Assert.True(ShowFunction(view, CPelmeDorTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting").Visible)
+    End Sub
+
+    <Fact>
     Public Sub WrongAdminPasswordIsRefused()
         Dim plugin As CPelmeDor = NewPlugin()
         Dim confirmed As Boolean = True

@@ -88,6 +88,15 @@ Public Class Plugin171Tests
     End Function
 
     <Fact>
+    Public Sub GroupTextAndPageNamePagesOpen()
+        Dim view As FDeviceView = Open(NewPlugin(everyFunction:=True))
+
+        Assert.True(ShowFunction(view, CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressGroupType, "MfpGroupSetting").Visible)
+        Assert.True(ShowFunction(view, CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressTextType, "MfpTextSetting").Visible)
+        Assert.True(ShowFunction(view, CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressPageName, "MfpPageNameSetting").Visible)
+    End Sub
+
+    <Fact>
     Public Sub FirstLoadShowsTheAddressBookUsersAndTracks()
         Dim view As FDeviceView = Open(NewPlugin(everyFunction:=True))
 

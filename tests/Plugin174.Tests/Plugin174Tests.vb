@@ -163,6 +163,13 @@ Public Class Plugin174Tests
     End Sub
 
     <Fact>
+    Public Sub SystemInfoPageOpens()
+        Dim view As FDeviceView = Open(NewPlugin())
+
+        Assert.True(ShowFunction(view, CIT5Ph33PluginTypes.FunctionTreeNodeType.DeviceSystemType, "MfpDeviceInfo").Visible)
+    End Sub
+
+    <Fact>
     Public Sub LocalFileSavedAndOpenedAgainGivesTheSameData()
         Dim plugin As CIT5Ph33Plugin = NewPlugin()
         Dim view As FDeviceView = Open(plugin)

@@ -177,6 +177,13 @@ Public Class Plugin176Tests
     End Sub
 
     <Fact>
+    Public Sub GroupPageOpens()
+        Dim view As FDeviceView = Open(NewPlugin())
+
+        Assert.True(ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AddressGroupType, "MfpGroupSetting").Visible)
+    End Sub
+
+    <Fact>
     Public Sub WrongAdminPasswordIsRefused()
         Dim plugin As CIT5Ph42Plugin = NewPlugin()
         Dim confirmed As Boolean = True
