@@ -72,6 +72,15 @@ Public Class Plugin037Tests
         Return view
     End Function
 
+    ''' <summary>Answers a file dialog (Mono's: the file name box is its editable combo box) with a path.</summary>
+    Private Shared Sub TypeFileName(ByVal dialog As Form, ByVal fileName As String)
+        Dim all As Func(Of Control, IEnumerable(Of Control)) = Nothing
+        all = Function(c) c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(all(x)))
+        For Each box As ComboBox In all(dialog).OfType(Of ComboBox).Where(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+            box.Text = fileName
+        Next
+    End Sub
+
     Private Shared Function Registered(ByVal abbrs As CAbbrCollection) As IEnumerable(Of String)
         Return abbrs.Cast(Of CAbbr).Where(Function(a) a.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(a) a.Name).ToList()
     End Function
@@ -118,9 +127,16 @@ Public Class Plugin037Tests
     <Fact>
     Public Sub LocalFileSavedAndOpenedAgainGivesTheSameData()
         Dim plugin As CMitaLio = NewPlugin()
+        ' An access permission for every function, as 042's device list gives them (the backup names fewer).
+        For Each func As PluginDefine.CEnumDefine.EFunction In [Enum].GetValues(GetType(PluginDefine.CEnumDefine.EFunction)).Cast(Of PluginDefine.CEnumDefine.EFunction).Distinct()
+            plugin.TargetDeviceManagementInfo.AccessPermissionList.Add(New CAccessPermission(func, True))
+        Next
         Dim view As FDeviceView = Open(plugin)
         Dim exported As String = Path.Combine(m_Folder, "exported.dat")
-        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, exported, CryptoKey))
+        ' On the users page, File > Export > Users, the file dialog answered with the file's name.
+        ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Answering(Sub() ClickMenu(view, "MenuItem_0_4_1"), Sub(dialog) TypeFileName(dialog, exported))
+        Assert.True(File.Exists(exported))
 
         Assert.True(plugin.SaveLocalFile(exported, CryptoKey, Path.Combine(m_Folder, "saved.dat"), CryptoKey))
         Dim opened As FDeviceView = Open(NewPlugin("saved.dat"))

@@ -74,14 +74,18 @@ Public Class Plugin168Tests
         Return view
     End Function
 
-    ''' <summary>Runs the action while a timer presses the default button of each dialog that asks; returns their names.</summary>
-    Private Shared Function Answering(ByVal action As Action) As List(Of String)
+    ''' <summary>
+    ''' Runs the action while a timer presses the default button of each dialog that asks, answer(form)
+    ''' filling it in first; returns their names.
+    ''' </summary>
+    Private Shared Function Answering(ByVal action As Action, Optional ByVal answer As Action(Of Form) = Nothing) As List(Of String)
         Dim asked As New List(Of String)
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
                                    For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
                                        If form.Modal AndAlso form.Visible AndAlso form.AcceptButton IsNot Nothing Then
                                            asked.Add(form.Name)
+                                           If answer IsNot Nothing Then answer(form)
                                            form.AcceptButton.PerformClick()
                                        End If
                                    Next
@@ -103,6 +107,15 @@ Public Class Plugin168Tests
     Private Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
         Return Assert.IsType(Of T)(Assert.Single(parent.Controls.Find(name, True)))
     End Function
+
+    ''' <summary>Answers a file dialog (Mono's: the file name box is its editable combo box) with a path.</summary>
+    Private Shared Sub TypeFileName(ByVal dialog As Form, ByVal fileName As String)
+        Dim boxes As Func(Of Control, IEnumerable(Of Control)) = Nothing
+        boxes = Function(c) c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(boxes(x)))
+        For Each box As ComboBox In boxes(dialog).OfType(Of ComboBox).Where(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+            box.Text = fileName
+        Next
+    End Sub
 
     <Fact>
     Public Sub FirstLoadShowsTheAddressBookUsersAndTracks()
@@ -126,6 +139,26 @@ Public Class Plugin168Tests
         Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
 
         Assert.Equal({"Sales", "Service desk", "Accounts"}, Names(Find(Of ListView)(Open(NewPlugin(device)), "lstAbbr")))
+    End Sub
+
+    <Fact>
+    Public Sub ExportedFileOpensAgainAsTheDevicesLocalFile()
+        Dim device As OpenApiDevice.DeviceServer = StartDevice()
+        Dim plugin As CGsLpPh30Plugin = NewPlugin(device)
+        Dim view As FDeviceView = Open(plugin)
+        Dim exported As String = Path.Combine(m_Folder, "exported.bin")
+        ' File > Export, the file dialog answered with the file's name.
+        Dim export As ToolStripMenuItem = view.MainMenuStrip.Items.OfType(Of ToolStripMenuItem).SelectMany(Function(i) i.DropDownItems.OfType(Of ToolStripMenuItem)).Single(Function(i) i.Name = "MenuItem_0_4")
+        Answering(Sub() export.PerformClick(), Sub(dialog) TypeFileName(dialog, exported))
+        Assert.True(File.Exists(exported))
+
+        ' Kept as the device's local file (the program's Device > Save as local file), it opens from the file alone.
+        Assert.True(plugin.SaveLocalFile(exported, plugin.CryptoKey, Path.Combine(m_Folder, "saved.dat"), plugin.CryptoKey))
+        device.Stop()
+        Dim local As CGsLpPh30Plugin = NewPlugin(device)
+        local.TargetDeviceManagementInfo.IsLocalFileManagement = True
+        local.TargetDeviceManagementInfo.LocalFileName = "saved.dat"
+        Assert.Equal({"Sales", "Support", "Accounts"}, Names(Find(Of ListView)(Open(local), "lstAbbr")))
     End Sub
 
     <Fact>

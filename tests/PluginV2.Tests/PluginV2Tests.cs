@@ -99,8 +99,8 @@ namespace PluginV2.Tests
             return view;
         }
 
-        /// <summary>Runs the action while a timer presses the default button of each dialog that asks.</summary>
-        private static void Answering(Action action)
+        /// <summary>Runs the action while a timer presses the default button of each dialog that asks, answer(form) filling it in first.</summary>
+        private static void Answering(Action action, Action<Form> answer = null)
         {
             using (Timer timer = new Timer { Interval = 100 })
             {
@@ -108,7 +108,9 @@ namespace PluginV2.Tests
                 {
                     foreach (Form form in Application.OpenForms.Cast<Form>().ToList())
                     {
-                        if (form.Modal && form.Visible && form.AcceptButton != null) form.AcceptButton.PerformClick();
+                        if (!form.Modal || !form.Visible || form.AcceptButton == null) continue;
+                        if (answer != null) answer(form);
+                        form.AcceptButton.PerformClick();
                     }
                 };
                 timer.Start();
@@ -150,6 +152,35 @@ namespace PluginV2.Tests
             Answering(() => Find<Button>(view, "btnWrite_AcsD").PerformClick());
 
             Assert.Equal(new[] { "Sales", "Service desk", "Accounts" }, Names(Find<ListView>(Open(NewPlugin(device)), "lstAbbr")));
+        }
+
+        [Fact]
+        public void ExportedFileOpensAgainAsTheDevicesLocalFile()
+        {
+            OpenApiDevice.DeviceServer device = StartDevice();
+            AbstractDevicePlugin plugin = NewPlugin(device);
+            Form view = Open(plugin);
+            string exported = Path.Combine(m_Folder, "exported.bin");
+            // File > Export, the file dialog answered with the file's name (Mono's: its editable combo box).
+            ToolStripMenuItem export = view.MainMenuStrip.Items.OfType<ToolStripMenuItem>().SelectMany(i => i.DropDownItems.OfType<ToolStripMenuItem>()).Single(i => i.Text == "&Export...");
+            Answering(() => export.PerformClick(), dialog =>
+            {
+                foreach (ComboBox box in AllControls(dialog).OfType<ComboBox>().Where(c => c.DropDownStyle == ComboBoxStyle.DropDown)) box.Text = exported;
+            });
+            Assert.True(File.Exists(exported));
+
+            // Kept as the device's local file (the program's Device > Save as local file), it opens from the file alone.
+            Assert.True(plugin.SaveLocalFile(exported, plugin.CryptoKey, Path.Combine(m_Folder, "saved.dat"), plugin.CryptoKey));
+            device.Stop();
+            AbstractDevicePlugin local = NewPlugin(device);
+            local.TargetDeviceManagementInfo.IsLocalFileManagement = true;
+            local.TargetDeviceManagementInfo.LocalFileName = "saved.dat";
+            Assert.Equal(new[] { "Sales", "Support", "Accounts" }, Names(Find<ListView>(Open(local), "lstAbbr")));
+        }
+
+        private static IEnumerable<Control> AllControls(Control parent)
+        {
+            return parent.Controls.Cast<Control>().SelectMany(c => new[] { c }.Concat(AllControls(c)));
         }
 
         [Fact]

@@ -61,11 +61,12 @@ Namespace ComSequence
 
       Dim result As New BackupV23.MfpData.DeviceManagement.CAccessPermissionCollection
       For i As Integer = 0 To sourceList.Count - 1
+        ' The program passes a permission for every function; the backup names fewer, and the others have no place here.
+        If Not [Enum].IsDefined(GetType(BackupV23.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList(i).FunctionKind.ToString) Then Continue For
         Dim wk As New BackupV23.MfpData.DeviceManagement.CAccessPermission
         ' The enum is mapped by member name, not numeric value. For example, a source DEVICE_INFO
-        ' becomes the backup DEVICE_INFO whatever number either enum gives it. A name missing from
-        ' the backup enum makes Enum.Parse throw ArgumentException. Enum.Parse returns Object, so
-        ' this assignment depends on implicit conversion.
+        ' becomes the backup DEVICE_INFO whatever number either enum gives it. Enum.Parse returns
+        ' Object, so this assignment depends on implicit conversion.
         wk.FunctionKind = [Enum].Parse(GetType(BackupV23.MfpData.DeviceManagement.CEnumDefine.EFunction),
                                        sourceList(i).FunctionKind.ToString)
 
@@ -87,6 +88,8 @@ Namespace ComSequence
 
       Dim result As New BackupV23.MfpData.DeviceManagement.CLoadConfigCollection
       For i As Integer = 0 To sourceList.Count - 1
+        ' As for the permissions: a function the backup does not name is left out.
+        If Not [Enum].IsDefined(GetType(BackupV23.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList.Item(i).FunctionKind.ToString) Then Continue For
         Dim wk As New BackupV23.MfpData.DeviceManagement.CLoadConfig
         wk.FunctionKind = [Enum].Parse(GetType(BackupV23.MfpData.DeviceManagement.CEnumDefine.EFunction),
                                        sourceList.Item(i).FunctionKind.ToString)
