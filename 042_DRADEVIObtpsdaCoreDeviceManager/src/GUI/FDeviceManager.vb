@@ -118,6 +118,7 @@ Namespace GUI
                 End If
                 Using deviceForm As Form = plugin.GetDeviceInfoForm()
                     If deviceForm Is Nothing Then Return False
+                    AddHandler deviceForm.Shown, AddressOf keepOnScreen
                     deviceForm.ShowDialog(Me)
                 End Using
                 ' The plugins that stamp the access dates declare NotifyLastAccessDate themselves; the base class has no such member.
@@ -243,6 +244,16 @@ Namespace GUI
         Private Sub saveDeviceList()
             If Not m_DeviceListManager.Save() Then MessageBox.Show("The device list could not be saved.", Text)
             refreshDeviceList()
+        End Sub
+
+        ''' <summary>
+        ''' Moves a window that starts partly off the screen onto it: the plugins' windows are centred
+        ''' on this one, and Mono, unlike Windows, does not keep one larger than it on the screen.
+        ''' </summary>
+        Private Sub keepOnScreen(ByVal sender As Object, ByVal e As EventArgs)
+            Dim form As Form = DirectCast(sender, Form)
+            Dim area As Rectangle = Screen.FromControl(form).WorkingArea
+            form.Location = New Point(Math.Max(area.Left, Math.Min(form.Left, area.Right - form.Width)), Math.Max(area.Top, Math.Min(form.Top, area.Bottom - form.Height)))
         End Sub
 
         Private Function findPlugin(ByVal device As Bean) As AbstractDevicePlugin
