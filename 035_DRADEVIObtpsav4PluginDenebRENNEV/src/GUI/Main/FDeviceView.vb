@@ -351,7 +351,8 @@ Namespace GUI.Main
                 Dim msg As New CMessageBox(m_Plugin.MessageBoxTitle)
                 msg.ShowErrorMsg(result, "")
             End If
-            If view IsNot Nothing Then CObj(view).DispListView()
+            ' The device information and counter pages have no list to show the import in.
+            If view IsNot Nothing AndAlso view.GetType().GetMethod("DispListView") IsNot Nothing Then CObj(view).DispListView()
             m_ParameterInfo.UpdateTree(device)
         End Sub
 
