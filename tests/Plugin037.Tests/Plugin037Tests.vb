@@ -127,10 +127,6 @@ Public Class Plugin037Tests
     <Fact>
     Public Sub LocalFileSavedAndOpenedAgainGivesTheSameData()
         Dim plugin As CMitaLio = NewPlugin()
-        ' An access permission for every function, as 042's device list gives them (the backup names fewer).
-        For Each func As PluginDefine.CEnumDefine.EFunction In [Enum].GetValues(GetType(PluginDefine.CEnumDefine.EFunction)).Cast(Of PluginDefine.CEnumDefine.EFunction).Distinct()
-            plugin.TargetDeviceManagementInfo.AccessPermissionList.Add(New CAccessPermission(func, True))
-        Next
         Dim view As FDeviceView = Open(plugin)
         Dim exported As String = Path.Combine(m_Folder, "exported.dat")
         ' On the users page, File > Export > Users, the file dialog answered with the file's name.
