@@ -58,7 +58,20 @@ Namespace GUI.Main
 
         Public Property LogFolderPath() As String
         Public Property TargetDevice() As DataObjectV65.CDevice
+        Private m_TargetDeviceManagementInfo As CDeviceManagementInfo
+        ''' <summary>
+        ''' The device's management info. The plug-in takes each one the window gets (the load's saved
+        ''' password, a super restore that the auth restore left pending), as the program keeps it.
+        ''' </summary>
         Public Property TargetDeviceManagementInfo() As CDeviceManagementInfo
+            Get
+                Return m_TargetDeviceManagementInfo
+            End Get
+            Set(ByVal value As CDeviceManagementInfo)
+                m_TargetDeviceManagementInfo = value
+                m_Plugin.TargetDeviceManagementInfo = value
+            End Set
+        End Property
 #End Region
 
         Public Sub New(ByVal _IcarusPh10Plugin As CIcarusPh10Plugin)
