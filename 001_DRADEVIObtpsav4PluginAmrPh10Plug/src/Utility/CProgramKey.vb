@@ -43,7 +43,7 @@ Public Class CProgramKey
     ''' first, then colour model, then send-mode rules, then the S/MIME certificate. The first
     ''' failure stops further checks.
     ''' </summary>
-    Public Shared Function Validator(ByVal objProgramKey As Address.CProgramKey, ByRef strErrorResource As String, ByVal strUseBoxID As String, ByVal blnDoSendTypeNoneCheck As Boolean, ByVal devDate As String, ByVal IsPrefixSuffix As Boolean) As Boolean
+    Public Shared Function Validator(ByVal objProgramKey As Address.CProgramKey, ByRef strErrorResource As String, ByVal strUseBoxID As String, ByVal blnDoSendTypeNoneCheck As Boolean, ByVal devDate As String, Optional ByVal IsPrefixSuffix As Boolean = False) As Boolean
         ' strErrorResource is ByRef and always starts empty, so a message left from an earlier
         ' call cannot leak into this result.
         strErrorResource = ""

@@ -221,7 +221,8 @@ Namespace GUI.Main
                      CAmrPh10PluginTypes.FunctionTreeNodeType.AuthUserType, _
                      CAmrPh10PluginTypes.FunctionTreeNodeType.AddressRootType, _
                      CAmrPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, _
-                     CAmrPh10PluginTypes.FunctionTreeNodeType.AddressGroupType
+                     CAmrPh10PluginTypes.FunctionTreeNodeType.AddressGroupType, _
+                     CAmrPh10PluginTypes.FunctionTreeNodeType.AddressProgramType
                     Return True
             End Select
             Return False
@@ -245,6 +246,8 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpAbbrSetting(info, device, m_ParameterInfo)
                 Case CAmrPh10PluginTypes.FunctionTreeNodeType.AddressGroupType
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
+                Case CAmrPh10PluginTypes.FunctionTreeNodeType.AddressProgramType
+                    Return New MdiChild.AddressSetting.MfpProgramKeySetting(info, device, m_ParameterInfo)
             End Select
             Return Nothing
         End Function

@@ -15,6 +15,10 @@ Namespace GUI.UserComponent
             AlphaNum
             Address
             ctComboBoxStyle
+            ' The kinds the destination pages of the program-key editor name (plug-in 038's).
+            Text
+            [Char]
+            IPAddress
         End Enum
 
         Public Sub New()

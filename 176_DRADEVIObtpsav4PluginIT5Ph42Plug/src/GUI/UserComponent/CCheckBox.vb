@@ -11,6 +11,8 @@ Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
 #ElseIf DENEBRENNEVOPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
+#ElseIf AMRPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Library
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 #End If

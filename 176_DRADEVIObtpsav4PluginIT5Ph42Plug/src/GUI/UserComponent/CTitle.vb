@@ -21,6 +21,10 @@ Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Define.Objects.Defines.Parame
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Define.Objects.Defines.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Define.Objects.Defines.Parameter.CDefineItem
+#ElseIf AMRPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Library
+Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Define.Objects.Defines.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Define.Objects.Defines.Parameter.CDefineItem
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Define.Objects.Defines.Parameter
@@ -46,7 +50,7 @@ Namespace GUI.UserComponent
 
     End Sub
 
-#If Not GARTALIA AndAlso Not IOPPH20PLUGIN AndAlso Not IOPPH10PLUGIN AndAlso Not ICARUSPH10PLUGIN AndAlso Not DENEBRENNEVOPH10PLUGIN Then
+#If Not GARTALIA AndAlso Not IOPPH20PLUGIN AndAlso Not IOPPH10PLUGIN AndAlso Not ICARUSPH10PLUGIN AndAlso Not DENEBRENNEVOPH10PLUGIN AndAlso Not AMRPH10PLUGIN Then
         '
         ' Display necessary satus
         '

@@ -662,7 +662,7 @@ Namespace GUI.MdiChild.AddressSetting
                             Else
                                 Select Case intEditFlag
                                     Case 3
-                                        .EditProgramKey.EditFlag = CEnumDefine.EEditFlag.Registered
+                                        .EditProgramKey.EditFlag = CEnumDefine.EEditFlag.Modified
                                     Case 4
                                         .EditProgramKey.EditFlag = CEnumDefine.EEditFlag.Appended
                                 End Select
@@ -730,7 +730,7 @@ Namespace GUI.MdiChild.AddressSetting
                             Else
                                 Select Case intEditFlag
                                     Case 3
-                                        objEditProgramKey.EditFlag = CEnumDefine.EEditFlag.Registered
+                                        objEditProgramKey.EditFlag = CEnumDefine.EEditFlag.Modified
                                     Case 4
                                         objEditProgramKey.EditFlag = CEnumDefine.EEditFlag.Appended
                                 End Select

@@ -2,6 +2,8 @@
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 #ElseIf IOPPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
+#ElseIf AMRPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Library
 #ElseIf IT5PH42PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 #ElseIf ICARUSPH10PLUGIN Then

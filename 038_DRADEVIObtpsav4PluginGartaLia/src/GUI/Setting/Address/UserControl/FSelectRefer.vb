@@ -4,6 +4,9 @@ Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 #ElseIf IOPPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
+#ElseIf AMRPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV41
 #ElseIf IT5PH42PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613

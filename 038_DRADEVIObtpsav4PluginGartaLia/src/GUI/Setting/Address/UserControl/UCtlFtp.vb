@@ -6,6 +6,10 @@ Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define.Objects.Address
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.UserComponent
 Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Define.Objects.Address.CAbbr
+#ElseIf AMRPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Define.Objects.Address.CAbbr
 #ElseIf IT5PH42PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.GUI.UserComponent

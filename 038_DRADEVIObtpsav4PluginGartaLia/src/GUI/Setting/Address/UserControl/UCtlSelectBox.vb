@@ -8,6 +8,11 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.UserComponent
 Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Define.Objects.Address.CAbbr
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
+#ElseIf AMRPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Define.Objects.Address.CAbbr
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV41
 #ElseIf IT5PH42PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.GUI.UserComponent

@@ -1,5 +1,7 @@
 #If IOPPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
+#ElseIf AMRPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV41
 #Else
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 #End If

@@ -24,7 +24,7 @@ Partial Class UCtlSelectDial
     Friend WithEvents lblSendMode As System.Windows.Forms.TextBox
     Friend WithEvents lblAbbrName As System.Windows.Forms.TextBox
     Friend WithEvents lblAbbrNo As System.Windows.Forms.TextBox
-    Friend WithEvents ctlIconList As iOpPh20Plugin.GUI.Setting.Address.UserControl.UCtlIconListAddress
+    Friend WithEvents ctlIconList As UCtlIconListAddress
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
@@ -39,7 +39,7 @@ Partial Class UCtlSelectDial
         Me.lblTitleAbbrName = New System.Windows.Forms.Label()
         Me.btnBrowse_AcsD = New System.Windows.Forms.Button()
         Me.lblTitleAbbrNo = New System.Windows.Forms.Label()
-        Me.ctlIconList = New iOpPh20Plugin.GUI.Setting.Address.UserControl.UCtlIconListAddress()
+        Me.ctlIconList = New UCtlIconListAddress()
         Me.grpSetting.SuspendLayout()
         Me.SuspendLayout()
         '

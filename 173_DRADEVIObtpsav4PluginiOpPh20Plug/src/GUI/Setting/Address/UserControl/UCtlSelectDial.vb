@@ -1,3 +1,12 @@
+#If AMRPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV41
+Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device
+Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Library
+Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.GUI.Setting.Address
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device
 Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common
@@ -5,6 +14,7 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address
 Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting.Address
+#End If
 
 Namespace GUI.Setting.Address.UserControl
 ''' <summary>

@@ -23,7 +23,7 @@ Partial Class UCtlSelectGroup
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.grpSetting = New System.Windows.Forms.GroupBox
-        Me.ctlIconList = New DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting.Address.UserControl.UCtlIconListAddress
+        Me.ctlIconList = New UCtlIconListAddress
         Me.lblGroupNo = New System.Windows.Forms.TextBox
         Me.lblGroupName = New System.Windows.Forms.TextBox
         Me.lblTitleGroupName = New System.Windows.Forms.Label
@@ -115,7 +115,7 @@ Partial Class UCtlSelectGroup
     Friend WithEvents lblTitleGroupNo As System.Windows.Forms.Label
     Friend WithEvents lblGroupName As System.Windows.Forms.TextBox
     Friend WithEvents lblGroupNo As System.Windows.Forms.TextBox
-    Friend WithEvents ctlIconList As DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting.Address.UserControl.UCtlIconListAddress
+    Friend WithEvents ctlIconList As UCtlIconListAddress
 
 
 End Class

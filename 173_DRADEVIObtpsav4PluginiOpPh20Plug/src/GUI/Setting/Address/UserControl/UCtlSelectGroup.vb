@@ -1,8 +1,18 @@
+#If AMRPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Common
+Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Library
+Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.Address
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV41
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Common
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common
 Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
+#End If
 
 Namespace GUI.Setting.Address.UserControl
 Public Class UCtlSelectGroup
@@ -14,10 +24,10 @@ Public Class UCtlSelectGroup
     ''' until ObjectToGUI or the browse dialog sets it.
     ''' </summary>
     Private mySelectGroupNo As String
-    Private myDeviceInfo As DRADEVIO.bt.psa.v4.DataObjectV34.CDevice
+    Private myDeviceInfo As MfpData.CDevice
     Private myParameterInfo As CParameterInfo
 
-    Private myGroupAbbrCollection As DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address.CGroupAbbrCollection
+    Private myGroupAbbrCollection As MfpData.Device.Address.CGroupAbbrCollection
 
     ''' <summary>
     ''' This list is never placed on the control. It is handed to FSelectList as the rows to choose
@@ -75,7 +85,7 @@ Public Class UCtlSelectGroup
 
     Public Sub ObjectToGUI(ByVal objAddressInfo As CAddressInfo, _
                            ByVal objParameterInfo As CParameterInfo, _
-                           ByVal objDeviceInfo As DRADEVIO.bt.psa.v4.DataObjectV34.CDevice, _
+                           ByVal objDeviceInfo As MfpData.CDevice, _
                            ByVal enmSendGroupType As CEnumDefine.SendGroupType, _
                            ByVal enmTargetModelType As CEnumDefine.TargetModelType)
         mySelectGroupNo = objAddressInfo.DispGroupAbbrNo

@@ -1,5 +1,7 @@
 #If IOPPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine
+#ElseIf AMRPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine
 #Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine
 #End If
