@@ -379,7 +379,12 @@ Public Class Plugin170Tests
         Find(Of CheckBox)(page.Controls.Find("ctlWeeklyTimerEnable", True)(0), "chkData_Acs").Checked = True
         Dim saturday As Control = page.Controls.Find("ctlWeeklyTimerSat", True)(0)
         Find(Of CheckBox)(saturday, "chkData_Acs").Checked = True
-        Find(Of NumericUpDown)(saturday, "numOnHour").Value = 9
+        ' Its hour typed twice in the box, the first taken as the box takes it when it is left (Mono's box
+        ' keeps that value, its text shows the second).
+        Dim hour As NumericUpDown = Find(Of NumericUpDown)(saturday, "numOnHour")
+        hour.Text = "23"
+        GetType(NumericUpDown).GetMethod("ValidateEditText", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(hour, Nothing)
+        hour.Text = "9"
         Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
 
         Dim reopened As FDeviceView = Open(NewPlugin())

@@ -102,13 +102,21 @@ Namespace GUI.MdiChild.AdminSetting.UserControl
         End Sub
 
         Private Sub Take(ByVal objFirst As CCommonTimeAccessValue, ByVal objSecond As CCommonTimeAccessValue)
-            objFirst.Hour = numOnHour.Value.ToString()
-            objFirst.Minute = numOnMinute.Value.ToString()
-            objSecond.Hour = numOffHour.Value.ToString()
-            objSecond.Minute = numOffMinute.Value.ToString()
+            objFirst.Hour = Typed(numOnHour).ToString()
+            objFirst.Minute = Typed(numOnMinute).ToString()
+            objSecond.Hour = Typed(numOffHour).ToString()
+            objSecond.Minute = Typed(numOffMinute).ToString()
         End Sub
 
-        Private Sub Data_Changed(ByVal sender As Object, ByVal e As EventArgs) Handles chkData_Acs.CheckedChanged, numOnHour.ValueChanged, numOnMinute.ValueChanged, numOffHour.ValueChanged, numOffMinute.ValueChanged
+        ''' <summary>
+        ''' The number a time box shows, within its range: Mono's box can keep its Value from an edit
+        ''' before when one typed change follows another, while its text shows the new one.
+        ''' </summary>
+        Private Shared Function Typed(ByVal num As NumericUpDown) As Decimal
+            Return Math.Min(num.Maximum, Math.Max(num.Minimum, CDec(Val(num.Text))))
+        End Function
+
+        Private Sub Data_Changed(ByVal sender As Object, ByVal e As EventArgs) Handles chkData_Acs.CheckedChanged, numOnHour.TextChanged, numOnMinute.TextChanged, numOffHour.TextChanged, numOffMinute.TextChanged
             RaiseEvent DataChanged(Me, e)
         End Sub
 
