@@ -15,6 +15,9 @@ Namespace Define
         ''' <summary>The definitions of an address (speed dial) entry.</summary>
         Public Shared Property DefAddress_Abbr() As New Objects.Address.CAbbr
 
+        ''' <summary>The definitions of a program key.</summary>
+        Public Shared ReadOnly Property DefAddress_ProgramKey() As New Objects.Address.CProgramKey
+
         ''' <summary>The kind of the last error.</summary>
         Public Shared Property ErrorStatus() As Constant.Fixed.ERR_STATUS
 

@@ -458,7 +458,8 @@ Namespace Utility
                         End If
                     End With
                 End If
-                ProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
+                ' Registered on the device (unchanged since the load), as a loaded speed dial is.
+                ProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                 Return True
             Else
                 Return False

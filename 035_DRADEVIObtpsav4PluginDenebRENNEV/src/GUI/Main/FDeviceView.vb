@@ -187,7 +187,7 @@ Namespace GUI.Main
 
         Private Shared Function HasView(ByVal nodeType As NodeType) As Boolean
             Select Case nodeType
-                Case NodeType.DeviceSystemType, NodeType.DeviceCounterType, NodeType.BoxList, NodeType.AddressSpeedDialType, NodeType.AuthUserType, NodeType.AuthAccountType
+                Case NodeType.DeviceSystemType, NodeType.DeviceCounterType, NodeType.BoxList, NodeType.AddressSpeedDialType, NodeType.AddressProgramType, NodeType.AuthUserType, NodeType.AuthAccountType
                     Return True
             End Select
             Return False
@@ -205,6 +205,8 @@ Namespace GUI.Main
                     Return New MdiChild.BoxInfo.MfpBoxList(info, device, m_ParameterInfo)
                 Case NodeType.AddressSpeedDialType
                     Return New MdiChild.AddressSetting.MfpAbbrSetting(info, device, m_ParameterInfo)
+                Case NodeType.AddressProgramType
+                    Return New MdiChild.AddressSetting.MfpProgramKeySetting(info, device, m_ParameterInfo)
                 Case NodeType.AuthUserType
                     Return New MdiChild.AuthSetting.MfpUserSetting(info, device, m_ParameterInfo)
                 Case NodeType.AuthAccountType

@@ -33,10 +33,12 @@ Namespace GUI.UserComponent
             CT_6
             CT_7
             CT_8
-            ' The name box of a program key, as plug-ins 176 and 035 call it, and 171's I-fax address.
+            ' The name box of a program key, as plug-ins 176 and 035 call it, 171's I-fax address, 035's fax number and I-fax address.
             UnderLine
             TYPE_TEXT
             PsaLabelAndText
+            input
+            INFO
         End Enum
 
         Friend WithEvents txtData As New TextBox With {.Name = "txtData", .Dock = DockStyle.Fill}

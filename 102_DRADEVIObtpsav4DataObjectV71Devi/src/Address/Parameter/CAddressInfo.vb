@@ -12,6 +12,13 @@ Namespace Address.Parameter
     <System.Xml.Serialization.XmlType(Namespace:="DataObjectV71.Device.Address.Parameter")> _
     Public Class CAddressInfo
 
+        ''' <summary>The send modes (SendMode's texts) that plug-in 035's program-key editor tells apart.</summary>
+        Public NotInheritable Class ePageType
+            Public Const None As String = "None"
+            Public Const SipFax As String = "SipFax"
+            Public Const IPAddressFax As String = "IPAddressFax"
+        End Class
+
         ''' <summary>
         ''' One send destination. GetKeyString reads only the mode object named by SendMode; the
         ''' other mode objects are held but not used there.

@@ -1,8 +1,14 @@
 Option Strict Off
 Option Explicit On 
 Imports System.Windows.Forms
+' Plug-in 035 compiles this file too, with DENEBRENNEVOPH10PLUGIN defined.
+#If DENEBRENNEVOPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Define.Objects.Defines.Parameter
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Define.Objects.Defines.Parameter
+#End If
 Namespace GUI.UserComponent
 	Public Class CComboBox
 

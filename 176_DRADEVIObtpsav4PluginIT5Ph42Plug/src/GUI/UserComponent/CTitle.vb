@@ -50,7 +50,7 @@ Namespace GUI.UserComponent
 
     End Sub
 
-#If Not GARTALIA AndAlso Not IOPPH20PLUGIN AndAlso Not IOPPH10PLUGIN AndAlso Not ICARUSPH10PLUGIN AndAlso Not DENEBRENNEVOPH10PLUGIN AndAlso Not AMRPH10PLUGIN Then
+#If Not GARTALIA AndAlso Not IOPPH20PLUGIN AndAlso Not IOPPH10PLUGIN AndAlso Not ICARUSPH10PLUGIN AndAlso Not AMRPH10PLUGIN Then
         '
         ' Display necessary satus
         '

@@ -1,6 +1,6 @@
 Namespace GUI.MdiChild.AddressSetting
     Partial Class MfpProgramKeySetting
-        Inherits DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.Common.AbstractMfpView
+        Inherits AbstractMfpView
 
         'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)

@@ -411,7 +411,7 @@ Namespace GUI.MdiChild.AddressSetting
                     SetEnabledPasteButton(False)
 
                 ' With one row selected, edit needs the key's send mode to be enabled and is
-                ' refused for a key marked Delete.
+                ' refused for a key marked Deleted.
                 Case 1 : Dim objDataEmptyAll As CParameterInfo.DataEmptyStatus
                     Dim objDataEmptyUnder As CParameterInfo.DataEmptyStatus
                     Dim objDataExist As CParameterInfo.DataExistStatus
@@ -423,7 +423,7 @@ Namespace GUI.MdiChild.AddressSetting
                     Dim MyProgramKey As CProgramKey = SelectedObject(0)
 
                     ' 編集ボタンの有効・無効
-                    If SelectedObject(0).EditFlag = EEditFlag.Delete Then
+                    If SelectedObject(0).EditFlag = EEditFlag.Deleted Then
                         SetEnabledEditButton(False)
                     Else
                         SetEnabledEditButton(bolEnableEdit)
@@ -440,8 +440,8 @@ Namespace GUI.MdiChild.AddressSetting
                         SetEnabledDeleteButton(False)
                         SetEnabledCopyButton(False)
                         ' An empty slot can only receive a paste, and not when it is marked
-                        ' Delete.
-                        If SelectedObject(0).EditFlag = EEditFlag.Delete Then
+                        ' Deleted.
+                        If SelectedObject(0).EditFlag = EEditFlag.Deleted Then
                             SetEnabledPasteButton(False)
                         Else
                             SetEnabledPasteButton(IsExistCopyData(objDataEmptyUnder))
@@ -750,7 +750,7 @@ Namespace GUI.MdiChild.AddressSetting
         ''' 	[Administrator]	2005/10/12	Created
         ''' </history>
         ''' --------------------------------------------------
-        Default Private Property [GetObject](ByVal intObjectIndex As Integer) As CProgramKey
+        Default Friend Property [GetObject](ByVal intObjectIndex As Integer) As CProgramKey
             Get
                 ' Me(i) and GetObject(i) index ProgramKeyCollection directly, and Set replaces
                 ' that entry in the device data.
@@ -933,28 +933,28 @@ Namespace GUI.MdiChild.AddressSetting
             ' オリジナル作成
             Select Case GetOriginalInfo(intIndex).EditFlag
                 ' For a slot that was empty on the device side, the baseline is the edited key
-                ' reset to defaults with flag NoEntry. The edit is therefore measured against a
+                ' reset to defaults with flag NotRegistered. The edit is therefore measured against a
                 ' default empty key, not against what the slot held.
-                Case EEditFlag.NoEntry
+                Case EEditFlag.NotRegistered
                     Dim objProgramKey As CProgramKey = objEditProgramKey.Copy()
                     ' ADD 2009/06/17 分割PJ 初期表示は「自身」 ---------------------------------------- START 
                     ' 初期値を再設定する
                     Utility.CProgramKey.SettingDefault(objProgramKey, m_DeviceInfo.IsA4Device)
                     ' ADD 2009/06/17 分割PJ 初期表示は「自身」 ---------------------------------------- END 
-                    objProgramKey.EditFlag = EEditFlag.NoEntry
+                    objProgramKey.EditFlag = EEditFlag.NotRegistered
                     Return objProgramKey
 
-                Case EEditFlag.Undo
+                Case EEditFlag.Registered
                     Select Case objEditProgramKey.EditFlag
                         ' A device key that was deleted on this screen gets the same default
-                        ' baseline, but with flag Undo, so a changed result becomes Update.
-                        Case EEditFlag.Delete
+                        ' baseline, but with flag Registered, so a changed result becomes Modified.
+                        Case EEditFlag.Deleted
                             Dim objProgramKey As CProgramKey = objEditProgramKey.Copy()
                             '  ADD 2009/06/17 分割PJ 初期表示は「自身」 ---------------------------------------- START 
                             ' 初期値を再設定する
                             Utility.CProgramKey.SettingDefault(objProgramKey, m_DeviceInfo.IsA4Device)
                             ' ADD 2009/06/17 分割PJ 初期表示は「自身」 ---------------------------------------- END
-                            objProgramKey.EditFlag = EEditFlag.Undo
+                            objProgramKey.EditFlag = EEditFlag.Registered
                             Return objProgramKey
 
                         Case Else
@@ -1030,8 +1030,8 @@ Namespace GUI.MdiChild.AddressSetting
                             End If
                             ' The result is compared with the baseline from CreateOriginalInfo. An
                             ' unchanged key gets the baseline flag back, so editing and then
-                            ' reverting leaves no pending change. A changed key moves Undo to
-                            ' Update and NoEntry to Add; any other flag, such as Add or Update, is
+                            ' reverting leaves no pending change. A changed key moves Registered to
+                            ' Modified and NotRegistered to Appended; any other flag, such as Appended or Modified, is
                             ' kept.
                             If .EditProgramKey.Equals(objEditProgramKey) Then
                                 ' オリジナルと同値の場合、オリジナルの設定状態を戻す
@@ -1039,10 +1039,10 @@ Namespace GUI.MdiChild.AddressSetting
                             Else
                                 ' 設定状態の再設定
                                 Select Case objEditFlag
-                                    Case EEditFlag.Undo
-                                        .EditProgramKey.EditFlag = EEditFlag.Update
-                                    Case EEditFlag.NoEntry
-                                        .EditProgramKey.EditFlag = EEditFlag.Add
+                                    Case EEditFlag.Registered
+                                        .EditProgramKey.EditFlag = EEditFlag.Modified
+                                    Case EEditFlag.NotRegistered
+                                        .EditProgramKey.EditFlag = EEditFlag.Appended
                                 End Select
                             End If
 
@@ -1091,8 +1091,8 @@ Namespace GUI.MdiChild.AddressSetting
                             i2 = Me.SelectedObjectIndex(intWalk)
                             objIndexList(intWalk) = i2
 
-                            ' Taken before ReferLicence is changed below, because for NoEntry
-                            ' slots and deleted Undo keys the baseline is derived from this same
+                            ' Taken before ReferLicence is changed below, because for NotRegistered
+                            ' slots and deleted Registered keys the baseline is derived from this same
                             ' key.
                             Dim objOriginalProgramKey As CProgramKey = Me.CreateOriginalInfo(i2, objProgramKey)
 
@@ -1113,7 +1113,7 @@ Namespace GUI.MdiChild.AddressSetting
                             ' 設定状態フラグの設定
                             objEditFlag = objOriginalProgramKey.EditFlag
                             ' Same flag rule as the single edit: an unchanged key gets the
-                            ' baseline flag back, Undo becomes Update, NoEntry becomes Add, and
+                            ' baseline flag back, Registered becomes Modified, NotRegistered becomes Appended, and
                             ' other flags are kept.
                             If objProgramKey.Equals(objOriginalProgramKey) Then
                                 ' オリジナルと同値の場合、オリジナルの設定状態を戻す
@@ -1121,10 +1121,10 @@ Namespace GUI.MdiChild.AddressSetting
                             Else
                                 ' 設定状態の再設定
                                 Select Case objEditFlag
-                                    Case EEditFlag.Undo
-                                        objProgramKey.EditFlag = EEditFlag.Update
-                                    Case EEditFlag.NoEntry
-                                        objProgramKey.EditFlag = EEditFlag.Add
+                                    Case EEditFlag.Registered
+                                        objProgramKey.EditFlag = EEditFlag.Modified
+                                    Case EEditFlag.NotRegistered
+                                        objProgramKey.EditFlag = EEditFlag.Appended
                                 End Select
                             End If
 
@@ -1258,16 +1258,16 @@ Namespace GUI.MdiChild.AddressSetting
                     ' 編集フラグの設定
                     objProgramKey = SelectedObject(i)
                     With objProgramKey
-                        ' Update and Undo become Delete; Add, ReferencedUpdate and ReferencedAdd
-                        ' become NoEntry; any other flag is kept. Every selected key is cleared
+                        ' Modified and Registered become Deleted; Appended, OnError and OnErrorDuplicate
+                        ' become NotRegistered; any other flag is kept. Every selected key is cleared
                         ' below, whatever its flag.
                         Select Case .EditFlag
-                            Case EEditFlag.Update, EEditFlag.Undo
-                                .EditFlag = EEditFlag.Delete
-                            Case EEditFlag.Add
-                                .EditFlag = EEditFlag.NoEntry
-                            Case EEditFlag.ReferencedUpdate, EEditFlag.ReferencedAdd
-                                .EditFlag = EEditFlag.NoEntry
+                            Case EEditFlag.Modified, EEditFlag.Registered
+                                .EditFlag = EEditFlag.Deleted
+                            Case EEditFlag.Appended
+                                .EditFlag = EEditFlag.NotRegistered
+                            Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
+                                .EditFlag = EEditFlag.NotRegistered
                         End Select
                         .Name = ""
                         '2008/02/04 削除で空きに設定する場合、「なし」に設定
@@ -1395,15 +1395,15 @@ Namespace GUI.MdiChild.AddressSetting
                     Dim objProgramKey As CProgramKey = .Item(intObjectIndex)
 
                     With objProgramKey
-                        ' Pasted keys are always marked Add, whatever flag the slot had before.
-                        .EditFlag = EEditFlag.Add
+                        ' Pasted keys are always marked Appended, whatever flag the slot had before.
+                        .EditFlag = EEditFlag.Appended
                         .KeyNo = strKeyNo
                         .SendConfiguration.AddressInfo.SmimeSetting.AddressNo = strKeyNo  'G3依存
 
                         ' 貼付する宛先が、回線「受信のみ」の場合「なし」をセットする
                         ' 貼付された回線の設定が存在し、回線数が一本で、回線番号が被っている場合は、
                         ' 貼付された回線を「なし」に設定する
-                        If objProgramKey.WhatIsMySendMode() = SendModeType.FaxAddress Then
+                        If objProgramKey.WhatIsMySendMode() = SendModeType.Fax Then
 
                             ' Line2
                             If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SupportFunction.IsSupportFax2nd Then

@@ -2,12 +2,13 @@ Namespace Define.Objects.Defines.Parameter
 
     ''' <summary>
     ''' The definition of one item of the device data: the bounds its value must keep and its longest text. An empty
-    ''' bound is not set.
+    ''' bound is not set. Necessary marks an item that must be given (CTitle shows its title in red).
     ''' </summary>
     Public Class CDefineItem
         Public Property Min() As String = ""
         Public Property Max() As String = ""
         Public Property MaxLength() As String = ""
+        Public Property Necessary() As Boolean
     End Class
 
 End Namespace

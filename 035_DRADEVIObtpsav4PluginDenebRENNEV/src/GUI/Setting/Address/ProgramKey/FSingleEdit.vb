@@ -293,10 +293,10 @@ Namespace GUI.Setting.Address.ProgramKey
                     Case DataObjectV71.Device.Common.CEnumDefine.SendModeType.Ifax
                         ctlIfax.GUIToObject(.SendConfiguration.AddressInfo.IfaxMode _
                                             , .FaxConfiguration.IfaxMode.Capability)
-                    Case DataObjectV71.Device.Common.CEnumDefine.SendModeType.Group
+                    Case DataObjectV71.Device.Common.CEnumDefine.SendModeType.GroupAbbr
                         'Group
                         ctlGroup.GUIToObject(.SendConfiguration.AddressInfo.GroupAbbrNo)
-                    Case DataObjectV71.Device.Common.CEnumDefine.SendModeType.Dial
+                    Case DataObjectV71.Device.Common.CEnumDefine.SendModeType.Abbr
                         'Dial
                         ctlAbbr.GUIToObject(.SendConfiguration.AddressInfo)
                     Case DataObjectV71.Device.Common.CEnumDefine.SendModeType.SipFax
@@ -402,8 +402,8 @@ Namespace GUI.Setting.Address.ProgramKey
                     If (.WhatIsMySendMode() = DataObjectV71.Device.Common.CEnumDefine.SendModeType.IPAddressFax) OrElse _
                         (.WhatIsMySendMode() = DataObjectV71.Device.Common.CEnumDefine.SendModeType.SipFax) Then
                         ' Every branch ends with "Pdf". Only IP-address and SIP fax keys on a
-                        ' non-v4 target model are also forced to fixed black color.
-                        If .WhatIsMyTargetModel() = DataObjectV71.Device.Common.CEnumDefine.TargetModelType.v4 Then
+                        ' target model other than a colour one are also forced to fixed black color.
+                        If .WhatIsMyTargetModel() = DataObjectV71.Device.Common.CEnumDefine.TargetModelType.Color Then
                             .ScanConfiguration.FileFormat = "Pdf"
                         Else
                             .JobCommonConfiguration.ColorInfo.IsAutoInfo = False
@@ -677,6 +677,66 @@ Namespace GUI.Setting.Address.ProgramKey
         End Sub
 
 
+        ''' <summary>Every destination page fills the editor's page area; ChengePanelSetting shows one.</summary>
+        Private Sub InitPanel()
+            For Each objControl As Control In New Control() {ctlNoSetting, ctlFax, ctlSmb, ctlFtp, ctlBox, ctlEmail, _
+                                                             ctlIfax, ctlGroup, ctlAbbr, ctlIpAddFax, ctlSipFax, ctlWebDav}
+                SetPanelProperty(objControl)
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' Shows the key's destination in the page of its send mode, the counterpart of
+        ''' GUIToObject_AddressInfo.
+        ''' </summary>
+        Private Sub ObjectToGUI_AddressInfo()
+            With myEditProgramKey.SendConfiguration.AddressInfo
+                Select Case myEditProgramKey.WhatIsMySendMode()
+                    Case DataObjectV71.Device.Common.CEnumDefine.SendModeType.Fax
+                        ctlFax.ObjectToGUI(.FaxMode, myEditProgramKey.FaxConfiguration.FaxCommonMode)
+                    Case DataObjectV71.Device.Common.CEnumDefine.SendModeType.Smb
+                        ctlSmb.ObjectToGUI(.SmbMode)
+                    Case DataObjectV71.Device.Common.CEnumDefine.SendModeType.Ftp
+                        ctlFtp.ObjectToGUI(.FtpServerMode)
+                    Case DataObjectV71.Device.Common.CEnumDefine.SendModeType.Box
+                        ctlBox.ObjectToGUI(.BoxMode)
+                    Case DataObjectV71.Device.Common.CEnumDefine.SendModeType.Email
+                        ctlEmail.ObjectToGUI(.EmailMode, False, True, .SmimeSetting, myEditProgramKey.KeyNo, _
+                                             myOriginalProgramKey.SendConfiguration.AddressInfo.SmimeSetting, myDevDate)
+                    Case DataObjectV71.Device.Common.CEnumDefine.SendModeType.Ifax
+                        ctlIfax.ObjectToGUI(.IfaxMode, myEditProgramKey.FaxConfiguration.IfaxMode.Capability)
+                    Case DataObjectV71.Device.Common.CEnumDefine.SendModeType.GroupAbbr
+                        ctlGroup.ObjectToGUI(myEditProgramKey.SendConfiguration.AddressInfo, myParameterInfo, myDeviceInfo, myIsVLANCall)
+                    Case DataObjectV71.Device.Common.CEnumDefine.SendModeType.Abbr
+                        ctlAbbr.ObjectToGUI(myEditProgramKey.SendConfiguration.AddressInfo, myParameterInfo, myDeviceInfo, _
+                                            myEditProgramKey.WhatIsMySendGroup(), myEditProgramKey.WhatIsMyTargetModel(), myIsVLANCall)
+                    Case DataObjectV71.Device.Common.CEnumDefine.SendModeType.SipFax
+                        ctlSipFax.ObjectToGUI(.SipFaxMode)
+                    Case DataObjectV71.Device.Common.CEnumDefine.SendModeType.IPAddressFax
+                        ctlIpAddFax.ObjectToGUI(.IPAddressFaxMode)
+                    Case DataObjectV71.Device.Common.CEnumDefine.SendModeType.WebDav
+                        ctlWebDav.ObjectToGUI(.WebDavMode)
+                End Select
+            End With
+        End Sub
+
+        ''' <summary>Shows the message of a failed check (its resource key) and returns to the page.</summary>
+        Private Sub SetFocusErrorControl(ByVal strErrorResource As String)
+            myMessageBox.ShowErrorMsg(strErrorResource, "")
+            txtName.Focus()
+        End Sub
+
+        ''' <summary>Shows who may refer to the key: a level or a group, with its number.</summary>
+        Private Sub dispReffer()
+            With myEditProgramKey.ReferLicence
+                If .UseReferLicence = "Group" Then
+                    lblReferPermissionType.Text = Library.CResource.GetResource("Referlicence_Name_Group", "", "") & " " & .ReferGroupNo
+                Else
+                    lblReferPermissionType.Text = Library.CResource.GetResource("Referlicence_Name_Level", "", "") & " " & .ReferPossibleLevel
+                End If
+            End With
+        End Sub
+
         Private Function IsSmbFileSharingBoxCount() As Boolean
             'ユーザBox数の取得
             Dim boxCount As Integer = 0
@@ -689,9 +749,9 @@ Namespace GUI.Setting.Address.ProgramKey
             'boxアドレス数の取得
             If myIsVLANCall Then
                 For Each objAbbr As DataObjectV71.Device.Address.CAbbr In myDeviceInfo.DeviceDataVLAN.Address.AbbrCollection
-                    ' Only entries whose edit flag is add or Fix_B, whose send mode is "Box" and
+                    ' Only entries whose edit flag is Appended or Registered, whose send mode is "Box" and
                     ' whose box has auto conversion on are counted.
-                    If (objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.add Or objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Fix_B) AndAlso _
+                    If (objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended Or objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered) AndAlso _
                        (objAbbr.SendConfiguration.AddressInfo.SendMode.Equals("Box")) AndAlso _
                        (objAbbr.SendConfiguration.AddressInfo.BoxMode.IsGenFormatAutoCnv) Then
                         boxCount += 1
@@ -699,7 +759,7 @@ Namespace GUI.Setting.Address.ProgramKey
                 Next
 
                 For Each progKey As DataObjectV71.Device.Address.CProgramKey In myDeviceInfo.DeviceDataVLAN.Address.ProgramKeyCollection
-                    If (progKey.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.add Or progKey.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Fix_B) AndAlso _
+                    If (progKey.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended Or progKey.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered) AndAlso _
                        (progKey.SendConfiguration.AddressInfo.SendMode.Equals("Box")) AndAlso _
                        (progKey.SendConfiguration.AddressInfo.BoxMode.IsGenFormatAutoCnv) Then
                         boxCount += 1
@@ -707,7 +767,7 @@ Namespace GUI.Setting.Address.ProgramKey
                 Next
             Else
                 For Each objAbbr As DataObjectV71.Device.Address.CAbbr In myDeviceInfo.DeviceData.Address.AbbrCollection
-                    If (objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.add Or objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Fix_B) AndAlso _
+                    If (objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended Or objAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered) AndAlso _
                        (objAbbr.SendConfiguration.AddressInfo.SendMode.Equals("Box")) AndAlso _
                        (objAbbr.SendConfiguration.AddressInfo.BoxMode.IsGenFormatAutoCnv) Then
                         boxCount += 1
@@ -715,7 +775,7 @@ Namespace GUI.Setting.Address.ProgramKey
                 Next
 
                 For Each progKey As DataObjectV71.Device.Address.CProgramKey In myDeviceInfo.DeviceData.Address.ProgramKeyCollection
-                    If (progKey.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.add Or progKey.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Fix_B) AndAlso _
+                    If (progKey.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended Or progKey.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered) AndAlso _
                        (progKey.SendConfiguration.AddressInfo.SendMode.Equals("Box")) AndAlso _
                        (progKey.SendConfiguration.AddressInfo.BoxMode.IsGenFormatAutoCnv) Then
                         boxCount += 1

@@ -127,6 +127,13 @@ Public Class UCtlIfax
 		CCheckBox.InitControl(chkResolution_200_200, objToolTip)
 		CCheckBox.InitControl(chkResolution_200_100, objToolTip)
 	End Sub
+
+	''' <summary>Turns the capability groups (compression, paper, resolution) on or off.</summary>
+	Private Sub controlEnabled(ByVal blnEnabled As Boolean)
+		Me.grpCompression.Enabled = blnEnabled
+		Me.grpPaper.Enabled = blnEnabled
+		Me.grpResolution.Enabled = blnEnabled
+	End Sub
 #End Region
 End Class
 End Namespace

@@ -212,29 +212,22 @@ Partial Public Class UCtlSelectDial
             Select Case objAbbr.WhatIsMySendMode
                 ' Registered entries of these send types are always listed, whatever the device
                 ' reports; the caller's send-group and model arguments do not change this.
-                Case CEnumDefine.SendModeType.E_SENDMODE_SCANTOE_MAIL   'E-Mail
+                ' (V7.1's send modes: one for the G3 fax lines, none for USB or the relay folder.)
+                Case CEnumDefine.SendModeType.Email   'E-Mail
                     Return True
-                Case CEnumDefine.SendModeType.E_SENDMODE_SCANTOFOLDER_FTP 'FTP/HTTP(S)
+                Case CEnumDefine.SendModeType.Ftp 'FTP/HTTP(S)
                     Return True
-                Case CEnumDefine.SendModeType.E_SENDMODE_SCANTOFOLDER_SMB 'SMB
+                Case CEnumDefine.SendModeType.Smb 'SMB
                     Return True
-                Case CEnumDefine.SendModeType.E_SENDMODE_FAX1 'G3 FAX
-                    Return True
-                Case CEnumDefine.SendModeType.E_SENDMODE_FAX2 'G3 FAX
-                    Return True
-                Case CEnumDefine.SendModeType.E_SENDMODE_FAX3 'G3 FAX
-                    Return True
-                Case CEnumDefine.SendModeType.E_SENDMODE_SCANTOFOLDER_USB 'USB
-                    Return True
-                Case CEnumDefine.SendModeType.E_SENDMODE_SCANTOFOLDER_CHUI
+                Case CEnumDefine.SendModeType.Fax 'G3 FAX
                     Return True
                 ' IP-address fax, SIP fax and WebDAV entries are listed only when the device
                 ' supports that feature.
-                Case CEnumDefine.SendModeType.E_SENDMODE_IFaxAddr  'IPFAX
+                Case CEnumDefine.SendModeType.IPAddressFax  'IPFAX
                     Return myParameterInfo.IsSupportIPAddressFax(myDeviceInfo)
-                Case CEnumDefine.SendModeType.E_SENDMODE_SipFax  'SIPFax
+                Case CEnumDefine.SendModeType.SipFax  'SIPFax
                     Return myParameterInfo.IsSupportSipFax(myDeviceInfo)
-                Case CEnumDefine.SendModeType.E_SENDMODE_WEBDAV
+                Case CEnumDefine.SendModeType.WebDav
                     Return myParameterInfo.IsSupportWebDAV(myDeviceInfo)
                 Case Else
                     Return False

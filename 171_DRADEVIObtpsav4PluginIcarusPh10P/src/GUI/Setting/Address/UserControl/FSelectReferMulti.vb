@@ -11,6 +11,9 @@ Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 #ElseIf IOPPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
