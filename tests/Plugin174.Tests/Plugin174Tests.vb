@@ -170,6 +170,41 @@ Public Class Plugin174Tests
     End Sub
 
     <Fact>
+    Public Sub ProgramKeyMadeOnThePageThroughItsEditorIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim keyView As Form = ShowFunction(view, CIT5Ph33PluginTypes.FunctionTreeNodeType.AddressProgramType, "MfpProgramKeySetting")
+        ' The user clicks the first (free) key: its mouse-up turns the page's buttons on.
+        Dim keys As ListView = Find(Of ListView)(keyView, "lstProgramKey")
+        keys.Items(0).Selected = True
+        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(keys, {New MouseEventArgs(MouseButtons.Left, 1, 4, 4, 0)})
+        ' A free key: its send mode first (e-mail), then its editor, where the user names it, gives its address,
+        ' turns its scan settings on (a key of the default monochrome model needs them) and presses OK (each
+        ' button in turn made the dialog's default one, which the answering presses).
+        Dim steps As New Queue(Of String)({"btnScanSetting_AcsD", "btnOK"})
+        Dim asked As List(Of String) = Answering(Sub() Find(Of Button)(keyView, "btnEdit_AcsD").PerformClick(),
+                                                 Sub(dialog)
+                                                     Select Case dialog.Name
+                                                         Case "FSelectMode"
+                                                             Find(Of RadioButton)(dialog, "rdoEmail_Acs").Checked = True
+                                                         Case "FSingleEdit"
+                                                             Find(Of GUI.UserComponent.PsaInputText)(dialog, "txtName").Text = "Lab mail"
+                                                             Find(Of GUI.UserComponent.PsaInputText)(Find(Of GUI.Setting.Address.UserControl.UCtlEmail)(dialog, "ctlEmail"), "txtAddress").Text = "lab@example.com"
+                                                             dialog.AcceptButton = Find(Of Button)(dialog, steps.Dequeue())
+                                                         Case "FScanSetting"
+                                                             Find(Of CheckBox)(dialog, "chkEnable_Acs").Checked = True
+                                                     End Select
+                                                 End Sub)
+        Assert.Equal({"FSelectMode", "FSingleEdit", "FScanSetting", "FSingleEdit"}, asked)
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Dim key As CProgramKey = reopened.TargetDevice.DeviceData.Address.ProgramKeyCollection(0)
+        Assert.Equal("Lab mail", key.Name)
+        Assert.Equal("Email", key.SendConfiguration.AddressInfo.SendMode)
+        Assert.Equal("lab@example.com", key.SendConfiguration.AddressInfo.EmailMode.ToInfo)
+    End Sub
+
+    <Fact>
     Public Sub LocalFileSavedAndOpenedAgainGivesTheSameData()
         Dim plugin As CIT5Ph33Plugin = NewPlugin()
         Dim view As FDeviceView = Open(plugin)

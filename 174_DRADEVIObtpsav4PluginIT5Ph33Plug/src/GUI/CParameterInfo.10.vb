@@ -545,7 +545,7 @@ Namespace GUI
                         objView = Nothing
                         Return
                     Case TreeItem_ProgramKeySetting
-                        Dim objView As Object = Me.myAbstractMfpView(intFunctionItem) ' MfpProgramKeySetting: out of the build
+                        Dim objView As MdiChild.AddressSetting.MfpProgramKeySetting = Me.myAbstractMfpView(intFunctionItem)
                         objView.ReDispListView()
                         objView.GetDataCount()
                         objView = Nothing

@@ -2,6 +2,8 @@
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
 #ElseIf IOPPH20PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+#ElseIf IT5PH33PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
 #End If

@@ -212,6 +212,7 @@ Namespace GUI.Main
                      CIT5Ph33PluginTypes.FunctionTreeNodeType.AddressRootType, _
                      CIT5Ph33PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, _
                      CIT5Ph33PluginTypes.FunctionTreeNodeType.AddressGroupType, _
+                     CIT5Ph33PluginTypes.FunctionTreeNodeType.AddressProgramType, _
                      CIT5Ph33PluginTypes.FunctionTreeNodeType.BoxList
                     Return True
             End Select
@@ -236,6 +237,8 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpAbbrSetting(info, device, m_ParameterInfo)
                 Case CIT5Ph33PluginTypes.FunctionTreeNodeType.AddressGroupType
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
+                Case CIT5Ph33PluginTypes.FunctionTreeNodeType.AddressProgramType
+                    Return New MdiChild.AddressSetting.MfpProgramKeySetting(info, device, m_ParameterInfo)
                 Case CIT5Ph33PluginTypes.FunctionTreeNodeType.BoxList
                     Return New MdiChild.BoxInfo.MfpBoxList(info, device, m_ParameterInfo)
             End Select

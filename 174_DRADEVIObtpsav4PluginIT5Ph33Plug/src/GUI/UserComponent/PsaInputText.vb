@@ -21,6 +21,7 @@ Namespace GUI.UserComponent
             CT_6
             CT_7
             CT_8
+            Required
         End Enum
 
         Friend WithEvents txtData As New TextBox With {.Name = "txtData", .Dock = DockStyle.Fill}

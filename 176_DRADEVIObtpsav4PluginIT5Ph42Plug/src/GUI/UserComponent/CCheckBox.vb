@@ -13,6 +13,8 @@ Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
 #ElseIf AMRPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Library
+#ElseIf IT5PH33PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 #End If

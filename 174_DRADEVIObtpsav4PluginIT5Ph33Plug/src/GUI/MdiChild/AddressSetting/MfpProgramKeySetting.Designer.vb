@@ -1,7 +1,7 @@
 Namespace GUI.MdiChild.AddressSetting
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class MfpProgramKeySetting
-    Inherits AddressSetting.AbstractMfpView
+    Inherits AbstractMfpView
 
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
     <System.Diagnostics.DebuggerNonUserCode()> _

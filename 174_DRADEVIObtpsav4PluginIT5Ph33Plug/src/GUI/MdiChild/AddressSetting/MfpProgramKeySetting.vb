@@ -11,7 +11,7 @@ Imports CProgramKeyUtility = DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Utility.CPr
 
 Namespace GUI.MdiChild.AddressSetting
 Public Class MfpProgramKeySetting
-    Inherits AddressSetting.AbstractMfpView
+    Inherits AbstractMfpView
     Private myProgramKeyCopyCollection As CProgramKeyCollection
     Private myMessageBox As CMessageBox
     Private myFilter As CFilter
@@ -269,7 +269,7 @@ Public Class MfpProgramKeySetting
                 Dim objProgramKey As CProgramKey
                 objProgramKey = SelectedObject(0)
                 ' A key marked for deletion cannot be edited, even when its send mode allows it.
-                If SelectedObject(0).EditFlag = EEditFlag.eDelete Then
+                If SelectedObject(0).EditFlag = EEditFlag.Deleted Then
                     SetEnabledEditButton(False)
                 Else
                     SetEnabledEditButton(bolEnableEdit)
@@ -284,7 +284,7 @@ Public Class MfpProgramKeySetting
                     '   削除済み
                     SetEnabledDeleteButton(False)
                     SetEnabledCopyButton(False)
-                    If SelectedObject(0).EditFlag = EEditFlag.eDelete Then
+                    If SelectedObject(0).EditFlag = EEditFlag.Deleted Then
                         SetEnabledPasteButton(False)
                     Else
                         ' Paste onto an empty key needs clipboard data and enough empty visible
@@ -420,7 +420,7 @@ Public Class MfpProgramKeySetting
 
         '   Paste時の空きの数を調べる
         For i = lstProgramKey.SelectedIndices(0) To lstProgramKey.Items.Count - 1
-            If (GetObject(GetObjectIndex(lstProgramKey.Items(i))).EntryExist = CProgramKey.PROGRAM_ENTRY_NONE) Then
+            If Not GetObject(GetObjectIndex(lstProgramKey.Items(i))).IsExist Then
                 EmptyCnt += 1
             End If
         Next
@@ -437,10 +437,9 @@ Public Class MfpProgramKeySetting
         End If
     End Sub
     '   プログラムキーを取得するインデクサー
-    Default Private Property GetObject(ByVal intObjectIndex As Integer) As CProgramKey
+    Private Property GetObject(ByVal intObjectIndex As Integer) As CProgramKey
         Get
-            ' This is the default property, so GetObject(i) = key replaces the stored element
-            ' rather than changing it in place.
+            ' GetObject(i) = key replaces the stored element rather than changing it in place.
             Return m_DeviceInfo.DeviceData.Address.ProgramKeyCollection(intObjectIndex)
         End Get
         Set(ByVal Value As CProgramKey)
@@ -530,21 +529,21 @@ Public Class MfpProgramKeySetting
     Private Function CreateOriginalInfo(ByVal intIndex As Integer, _
                                         ByVal objEditProgramKey As CProgramKey) As CProgramKey
         Dim objOriginalProgramKey As CProgramKey
-        ' The baseline for change detection comes from DeviceDataB02. A key originally added gets
+        ' The baseline for change detection comes from DeviceDataB02. An empty key gets
         ' a default-reset copy of the edited key as its baseline, so any content counts as a
-        ' change. A copy-added key that is now deleted gets the same treatment.
+        ' change. A registered key that is now deleted gets the same treatment.
         Select Case GetOriginalInfo(intIndex).EditFlag
-            Case EEditFlag.eAdd
+            Case EEditFlag.NotRegistered
                 objOriginalProgramKey = objEditProgramKey.Copy
                 CProgramKeyUtility.SettingDefault(objOriginalProgramKey, m_DeviceInfo.IsA4Device)
-                objOriginalProgramKey.EditFlag = EEditFlag.eAdd
+                objOriginalProgramKey.EditFlag = EEditFlag.NotRegistered
                 Return objOriginalProgramKey
-            Case EEditFlag.eCopyAdd
+            Case EEditFlag.Registered
                 Select Case objEditProgramKey.EditFlag
-                    Case EEditFlag.eDelete
+                    Case EEditFlag.Deleted
                         objOriginalProgramKey = objEditProgramKey.Copy
                         CProgramKeyUtility.SettingDefault(objOriginalProgramKey, m_DeviceInfo.IsA4Device)
-                        objOriginalProgramKey.EditFlag = EEditFlag.eCopyAdd
+                        objOriginalProgramKey.EditFlag = EEditFlag.Registered
                         Return objOriginalProgramKey
                     Case Else
                         Return GetOriginalInfo(intIndex).Copy
@@ -611,33 +610,19 @@ Public Class MfpProgramKeySetting
                             objEditFlag = objWorkProgramKey.EditFlag
                             '   参照権限が魅せない場合の対応
 
-                            Dim strReferAddressPolicy As String = m_DeviceInfo.DeviceData.DeviceAdminSetting.SettingReference.ReferLicencePolicy.ReferAddressPolicy
-
-                            ' When the address reference policy is "NotUse" and the reference type
-                            ' was changed, the baseline type is put back and the group is forced
-                            ' to "1". This happens only if the baseline group is not already "1".
-                            If strReferAddressPolicy = "NotUse" Then
-                                If Not .EditProgramKey.ReferLicence.UseReferLicence.Equals(objWorkProgramKey.ReferLicence.UseReferLicence) Then
-                                    If Not objWorkProgramKey.ReferLicence.ReferGroupNo.Equals("1") Then
-                                        .EditProgramKey.ReferLicence.UseReferLicence = _
-                                                     objWorkProgramKey.ReferLicence.UseReferLicence
-
-                                        .EditProgramKey.ReferLicence.ReferGroupNo = "1"
-                                    End If
-                                End If
-                            Else
-                                '   参照権限の設定
-                                '   参照元、権限設定のどちらかが異なっている場合
-                                If (.EditProgramKey.ReferLicence.UseReferLicence.Equals(objWorkProgramKey.ReferLicence.UseReferLicence) = False) Then
-                                    'グループの誤り
-                                    If (.EditProgramKey.ReferLicence.UseReferLicence = "Group") Then
-                                        '   参照権限
-                                        .EditProgramKey.ReferLicence.ReferPossibleLevel = objWorkProgramKey.ReferLicence.ReferPossibleLevel
-                                        'グループ権限の誤り
-                                    ElseIf (.EditProgramKey.ReferLicence.UseReferLicence = "Level") Then
-                                        '   完納参照権限の設定なし
-                                        .EditProgramKey.ReferLicence.ReferGroupNo = objWorkProgramKey.ReferLicence.ReferGroupNo
-                                    End If
+                            ' V6.7's data holds no address reference policy (its NotUse case): the reference type
+                            ' and level or group are kept as the user set them.
+                            '   参照権限の設定
+                            '   参照元、権限設定のどちらかが異なっている場合
+                            If (.EditProgramKey.ReferLicence.UseReferLicence.Equals(objWorkProgramKey.ReferLicence.UseReferLicence) = False) Then
+                                'グループの誤り
+                                If (.EditProgramKey.ReferLicence.UseReferLicence = "Group") Then
+                                    '   参照権限
+                                    .EditProgramKey.ReferLicence.ReferPossibleLevel = objWorkProgramKey.ReferLicence.ReferPossibleLevel
+                                    'グループ権限の誤り
+                                ElseIf (.EditProgramKey.ReferLicence.UseReferLicence = "Level") Then
+                                    '   完納参照権限の設定なし
+                                    .EditProgramKey.ReferLicence.ReferGroupNo = objWorkProgramKey.ReferLicence.ReferGroupNo
                                 End If
                             End If
 
@@ -646,15 +631,15 @@ Public Class MfpProgramKeySetting
                                 '   EditFlagを元に戻す
                                 .EditProgramKey.EditFlag = objEditFlag
                             Else
-                                ' When the content differs from the baseline, a deleted or
-                                ' copy-added key becomes eAdd and an added key becomes eUpdated.
+                                ' When the content differs from the baseline, a registered key
+                                ' becomes Modified and an empty one Appended.
                                 ' Keys with any other flag already count as modified, so their
                                 ' flag stays as it is.
                                 Select Case objEditFlag
-                                    Case EEditFlag.eDelete, EEditFlag.eCopyAdd
-                                        .EditProgramKey.EditFlag = EEditFlag.eAdd
-                                    Case EEditFlag.eAdd
-                                        .EditProgramKey.EditFlag = EEditFlag.eUpdated
+                                    Case EEditFlag.Registered
+                                        .EditProgramKey.EditFlag = EEditFlag.Modified
+                                    Case EEditFlag.NotRegistered
+                                        .EditProgramKey.EditFlag = EEditFlag.Appended
                                     Case Else
                                         '   その他の時は、修正データなので変更しない
                                 End Select
@@ -706,7 +691,7 @@ Public Class MfpProgramKeySetting
                         intObjectIndex = SelectedObjectIndex(i)
                         intSavedIndex(i) = intObjectIndex
                         ' The baseline is built before the key is changed. SelectedObject returns
-                        ' the live object, and for an original flagged eAdd the baseline is copied
+                        ' the live object, and for an original flagged NotRegistered the baseline is copied
                         ' from that same object.
                         objSaveProgramKey = CreateOriginalInfo(intObjectIndex, objEditProgramKey)
                         With objEditProgramKey
@@ -722,13 +707,12 @@ Public Class MfpProgramKeySetting
                                 '   編集変更なし、EditFlagを元に戻す
                                 .EditFlag = objEditFlag
                             Else
-                                ' This handles the same transitions as the single edit, except
-                                ' that eCopyAdd is not listed here and so is left unchanged.
+                                ' This handles the same transitions as the single edit.
                                 Select Case objEditFlag
-                                    Case EEditFlag.eDelete
-                                        .EditFlag = EEditFlag.eAdd
-                                    Case EEditFlag.eAdd
-                                        .EditFlag = EEditFlag.eUpdated
+                                    Case EEditFlag.Registered
+                                        .EditFlag = EEditFlag.Modified
+                                    Case EEditFlag.NotRegistered
+                                        .EditFlag = EEditFlag.Appended
                                     Case Else
                                         '   その他の場合、修正なので、不変
                                 End Select
@@ -830,15 +814,13 @@ Public Class MfpProgramKeySetting
             For i = 0 To lstProgramKey.SelectedItems.Count - 1
                 objProgramKey = SelectedObject(i)
                 With objProgramKey
-                    ' Delete flag transitions: eNone and eCopyAdd become eDelete; eUpdated and the
-                    ' batch flags become eAdd. eAdd and eDelete are left unchanged.
+                    ' Delete flag transitions: registered and modified keys become Deleted; an
+                    ' appended key becomes empty again. Empty and deleted keys are left unchanged.
                     Select Case .EditFlag
-                        Case EEditFlag.eNone, EEditFlag.eCopyAdd
-                            .EditFlag = EEditFlag.eDelete
-                        Case EEditFlag.eUpdated
-                            .EditFlag = EEditFlag.eAdd
-                        Case EEditFlag.eBatchAdd, EEditFlag.eBatchRefer
-                            .EditFlag = EEditFlag.eAdd
+                        Case EEditFlag.Registered, EEditFlag.Modified
+                            .EditFlag = EEditFlag.Deleted
+                        Case EEditFlag.Appended
+                            .EditFlag = EEditFlag.NotRegistered
                     End Select
                     ' The content is cleared and reset to defaults, which makes the key read as
                     ' unregistered for the counts and buttons.
@@ -940,7 +922,7 @@ Public Class MfpProgramKeySetting
                 ' one object between two keys.
                 .Item(intPasteObjectIndex) = objPasteData.Item(i).Copy
                 With .Item(intPasteObjectIndex)
-                    .EditFlag = EEditFlag.eUpdated
+                    .EditFlag = EEditFlag.Appended
                     .KeyNo = strKeyNo
                     .SendConfiguration.AddressInfo.SmimeSetting.AddressNo = strKeyNo
                     If .WhatIsMySendMode() = SendModeType.Fax Then 'Faxの場合

@@ -16,6 +16,9 @@ Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
 #ElseIf DENEBRENNEVOPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
+#ElseIf IT5PH33PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV42

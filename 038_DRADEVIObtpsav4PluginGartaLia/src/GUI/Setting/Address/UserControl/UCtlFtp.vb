@@ -22,6 +22,10 @@ Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Define.Objects.Addr
 Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.UserComponent
 Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Define.Objects.Address.CAbbr
+#ElseIf IT5PH33PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Define.Objects.Address.CAbbr
 #Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.UserComponent

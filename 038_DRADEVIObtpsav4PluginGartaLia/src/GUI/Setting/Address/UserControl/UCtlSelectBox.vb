@@ -28,6 +28,11 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.UserComponent
 Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Define.Objects.Address.CAbbr
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
+#ElseIf IT5PH33PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Define.Objects.Address.CAbbr
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
 #Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.UserComponent

@@ -14,6 +14,14 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.Address
 Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.GUI.Setting.Address.UserControl
 Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV41
+#ElseIf IT5PH33PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV67
+Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.GUI.Setting.Address.UserControl
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
 #Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.Parameter
@@ -125,7 +133,11 @@ Public Class FSelectMode
         Call GUIToObject(myEditProgramKey)
 
         '派生項目にデフォルト値を設定
+#If IT5PH33PLUGIN Then
+        Call Utility.CProgramKey.SetDefaultValue_ScanFax(myEditProgramKey, myDeviceInfo.IsA4Device)
+#Else
         Call Utility.CProgramKey.SetDefaultValue_ScanFax(myEditProgramKey)
+#End If
 
         '画面 Form 閉じる。
         Me.DialogResult = DialogResult.OK

@@ -2,6 +2,8 @@
 Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address.Parameter
 #ElseIf AMRPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.Address.Parameter
+#ElseIf IT5PH33PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.Parameter
 #Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.Parameter
 #End If

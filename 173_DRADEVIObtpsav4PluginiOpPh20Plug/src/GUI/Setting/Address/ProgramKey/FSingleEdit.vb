@@ -2,6 +2,8 @@
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
 #ElseIf AMRPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV41
+#ElseIf IT5PH33PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
 #Else
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 #End If
@@ -127,7 +129,12 @@ Public Class FSingleEdit
         ctlSmb.InitControl(Define.Validater.DefAddress_Abbr.SendConfiguration.AddressInfo.SmbMode, lblNecessary, ToolTip1)
         ctlFtp.InitControl(Define.Validater.DefAddress_Abbr.SendConfiguration.AddressInfo.FtpServerMode, lblNecessary, ToolTip1)
         ctlBox.InitControl(Define.Validater.DefAddress_Abbr.SendConfiguration.AddressInfo.BoxMode, ToolTip1, UserControl.FSelectList.DataType.SelectBoxFromProgram, myDeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Security)
+#If IT5PH33PLUGIN Then
+        ' Plug-in 174's e-mail page keeps its certificate buttons off on a device without a hard disk.
+        ctlEmail.InitControl(Define.Validater.DefAddress_Abbr.SendConfiguration.AddressInfo.EmailMode, lblNecessary, ToolTip1, myParameterInfo.MessageBoxTitle, myDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.Hdd.IsInstalled)
+#Else
         ctlEmail.InitControl(Define.Validater.DefAddress_Abbr.SendConfiguration.AddressInfo.EmailMode, lblNecessary, ToolTip1, myParameterInfo.MessageBoxTitle)
+#End If
         ctlIfax.InitControl(Define.Validater.DefAddress_Abbr.SendConfiguration.AddressInfo.IfaxMode, lblNecessary, ToolTip1)
         ctlAbbr.InitControl()
         ctlGroup.InitControl()
@@ -416,7 +423,11 @@ Public Class FSingleEdit
         ' GUIToObject has already written the form's values into myEditProgramKey, so an entry
         ' that fails validation keeps them in the object when this returns early. The fourth
         ' argument is True here and False before the detail dialogs open.
+#If IT5PH33PLUGIN Then
+        If Not Utility.CProgramKey.Validator(myEditProgramKey, strMessage, ctlBox.rdoSelectList_Acs.Checked.ToString, True, myDevDate, myDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SystemConnection.IsPrefixSuffix) Then
+#Else
         If Not Utility.CProgramKey.Validator(myEditProgramKey, strMessage, ctlBox.rdoSelectList_Acs.Checked.ToString, True, myDevDate) Then
+#End If
             SetFocusErrorControl(strMessage)
             Exit Sub
         End If
@@ -489,7 +500,11 @@ Public Class FSingleEdit
 
         ' The entry is validated before the scan dialog opens, so the copies it receives hold
         ' checked data.
+#If IT5PH33PLUGIN Then
+        If Not Utility.CProgramKey.Validator(myEditProgramKey, strMessage, ctlBox.rdoSelectList_Acs.Checked.ToString, False, myDevDate, myDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SystemConnection.IsPrefixSuffix) Then
+#Else
         If Not Utility.CProgramKey.Validator(myEditProgramKey, strMessage, ctlBox.rdoSelectList_Acs.Checked.ToString, False, myDevDate) Then
+#End If
             SetFocusErrorControl(strMessage)
             Exit Sub
         End If
@@ -590,7 +605,11 @@ Public Class FSingleEdit
         GUIToObject(myEditProgramKey)
 
         ' 機能設定値の登録処理を行う
+#If IT5PH33PLUGIN Then
+        If Not Utility.CProgramKey.Validator(myEditProgramKey, strMessage, ctlBox.rdoSelectList_Acs.Checked.ToString, False, myDevDate, myDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SystemConnection.IsPrefixSuffix) Then
+#Else
         If Not Utility.CProgramKey.Validator(myEditProgramKey, strMessage, ctlBox.rdoSelectList_Acs.Checked.ToString, False, myDevDate) Then
+#End If
             SetFocusErrorControl(strMessage)
             Exit Sub
         End If
@@ -669,7 +688,11 @@ Public Class FSingleEdit
         GUIToObject_Header(objEditProgramKey, txtName.Text, strSendGroup, strSendMode)
         GUIToObject_AddressInfo(objEditProgramKey)
 
+#If IT5PH33PLUGIN Then
+        Utility.CProgramKey.SettingDefault(objDefaultProgramKey, myDeviceInfo.IsA4Device)
+#Else
         Utility.CProgramKey.SettingDefault(objDefaultProgramKey)
+#End If
         With objDefaultProgramKey
             .SendConfiguration.SendGroup = objEditProgramKey.SendConfiguration.SendGroup
             .SendConfiguration.AddressInfo.SendMode = objEditProgramKey.SendConfiguration.AddressInfo.SendMode
@@ -783,8 +806,16 @@ Public Class FSingleEdit
     End Sub
 
     Private Sub InitData()
+#If IT5PH33PLUGIN Then
+        Utility.CProgramKey.SettingDefault(myEditProgramKey, myDeviceInfo.IsA4Device)
+#Else
         Utility.CProgramKey.SettingDefault(myEditProgramKey)
+#End If
+#If IT5PH33PLUGIN Then
+        Utility.CProgramKey.SettingDefault(myOriginalProgramKey, myDeviceInfo.IsA4Device)
+#Else
         Utility.CProgramKey.SettingDefault(myOriginalProgramKey)
+#End If
     End Sub
 
     Private Sub DispInitData()

@@ -5,6 +5,13 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common
 Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.Address
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV41
+#ElseIf IT5PH33PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Common
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
+Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Common
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library

@@ -70,6 +70,14 @@ Public Class UCtlIfax
         End With 'objCapability
     End Sub
 
+    ''' <summary>
+    ''' Switches the capability groups (compression, paper, resolution) on or off.
+    ''' </summary>
+    Private Sub controlEnabled(ByVal blnEnabled As Boolean)
+        grpCompression.Enabled = blnEnabled
+        grpPaper.Enabled = blnEnabled
+        grpResolution.Enabled = blnEnabled
+    End Sub
 
     ''' <summary>
     ''' Mapping data from GUI to object

@@ -270,14 +270,14 @@ Namespace GUI.Setting.Address.UserControl
                 Select Case objAbbr.WhatIsMySendMode()
                     ' These send types are listed whatever the device is. The three cases below
                     ' depend on device support, and any other type is hidden.
-                    Case CEnumDefine.SendModeType.SModeSFTP, CEnumDefine.SendModeType.SModeSMB, CEnumDefine.SendModeType.SModeFTP, CEnumDefine.SendModeType.SModeBOX, _
-                         CEnumDefine.SendModeType.SModeFax, CEnumDefine.SendModeType.SModeInternetFax, CEnumDefine.SendModeType.SModeNetworkFax, CEnumDefine.SendModeType.SModeLanFax
+                    Case CEnumDefine.SendModeType.Smb, CEnumDefine.SendModeType.Ftp, CEnumDefine.SendModeType.Box, _
+                         CEnumDefine.SendModeType.Fax, CEnumDefine.SendModeType.Ifax
                         Return True
-                    Case CEnumDefine.SendModeType.SModeIpFax
+                    Case CEnumDefine.SendModeType.IPAddressFax
                         Return myParameterInfo.IsSupportIPAddressFax(myDeviceInfo)
-                    Case CEnumDefine.SendModeType.SModeSipFax
+                    Case CEnumDefine.SendModeType.SipFax
                         Return (myParameterInfo.IsSupportSipFax(myDeviceInfo))
-                    Case CEnumDefine.SendModeType.SModeWebDAV
+                    Case CEnumDefine.SendModeType.WebDav
                         Return (myParameterInfo.IsSupportWebDAV(myDeviceInfo))
                     Case Else
                         Return False
