@@ -63,7 +63,7 @@ Public Class BulkMaintenanceTests
     Private Function Abbrs(ByVal device As OpenApiDevice.DeviceServer) As IEnumerable(Of String)
         Dim read As New CGetAddress(m_Folder, CDevice.VLANCase.Non) With {.HostAddress = "127.0.0.1:" & device.Port, .RegisteredMfpName = "stand-in", .AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD}
         Assert.True(read.Execute())
-        Return read.TargetDevice.DeviceDataB02.Address.AbbrCollection.Cast(Of Device.Address.CAbbr)().Select(Function(a) a.Name)
+        Return read.TargetDevice.DeviceDataB02.Address.AbbrCollection.Cast(Of Device.Address.CAbbr)().Select(Function(a) a.Name & " " & a.SendConfiguration.AddressInfo.EmailMode.ToInfo)
     End Function
 
     <Fact>
@@ -120,14 +120,33 @@ Public Class BulkMaintenanceTests
     End Sub
 
     <Fact>
-    Public Sub AnAddressBookEntryRenamedInTheWizardIsRenamedOnBothDevices()
+    Public Sub AnAddressBookEntryRenamedInTheWizardIsRenamedOnBothDevicesWithItsAddress()
         Dim wizard As New CAbbrMaintenanceWizard(DeviceList(), Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption With {.BulkFunctionLogNearFullGoNext = True})
         Using driver As New WizardDriver With {.AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD, .NewName = "Accounts EU"}
             wizard.Execute()
             For Each device As OpenApiDevice.DeviceServer In m_Devices
-                Assert.True({"Sales", "Support", "Accounts EU"}.SequenceEqual(Abbrs(device)), String.Join(",", Abbrs(device)) & " | " & String.Join(",", driver.Pages) & " | " & String.Join(" | ", driver.Messages) & " | " & String.Join(",", driver.Results))
+                Assert.True({"Sales sales@example.com", "Support support@example.com", "Accounts EU accounts@example.com"}.SequenceEqual(Abbrs(device)), String.Join(",", Abbrs(device)) & " | " & String.Join(",", driver.Pages) & " | " & String.Join(" | ", driver.Messages) & " | " & String.Join(",", driver.Results))
             Next
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub WizardsRunOneAfterAnotherInOneSessionEachListTheDevices()
+        ' As the program hands devices over: with their model's system OID (so that the wizards ask each
+        ' device's network before they list it) and no administrator password.
+        For Each wizardType As Type In {GetType(CUserMaintenanceWizard), GetType(CAbbrMaintenanceWizard), GetType(CUserMaintenanceWizard), GetType(CAbbrMaintenanceWizard)}
+            Dim list As CDeviceManagementInfoCollection = DeviceList()
+            For Each info As CDeviceManagementInfo In list
+                info.SysObjectId = "1.3.6.1.4.1.18334.1.1.1.2.1.32.1.2"
+                info.AdminInfo.Password = ""
+            Next
+            Dim wizard As Object = Activator.CreateInstance(wizardType, list, Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption With {.BulkFunctionLogNearFullGoNext = True})
+            Dim loadPage As String = If(wizardType Is GetType(CUserMaintenanceWizard), "LoadUserDataResult", "LoadAbbrDataResult")
+            Using driver As New WizardDriver With {.AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD, .CancelOn = loadPage}
+                wizard.Execute()
+                Assert.True(driver.Pages.Contains(loadPage), wizardType.Name & ": " & String.Join(",", driver.Pages) & " | " & String.Join(" | ", driver.Messages))
+            End Using
+        Next
     End Sub
 
     <Fact>

@@ -203,6 +203,8 @@ Friend Class WizardDriver
                 ' a page is shown once the wizard has checked its devices
                 If Find(dialog, "pnlClient_No").Controls.Count = 0 Then Return
                 Dim page As Control = Find(dialog, "pnlClient_No").Controls(0)
+                ' 004's device page, shown while the wizard asks the devices' networks, is filled once they answer
+                If page.GetType().Name = "SelectDevice" AndAlso CType(Find(page, "ltvDeviceList"), ListView).Items.Count = 0 Then Return
                 If m_Done.Add(page) Then
                     Pages.Add(page.GetType().Name)
                     If page.GetType().Name = CancelOn Then

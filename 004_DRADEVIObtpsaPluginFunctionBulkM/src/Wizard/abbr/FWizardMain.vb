@@ -274,6 +274,11 @@ Partial Public Class FWizardMain
     ' VLANWork（PSA対応　本体から現在値読込　Wizard Abbr はここから)
     Private Sub endLoadFromDeviceCallback(ByVal ar As IAsyncResult)
         Try
+            ' The probes answer on worker threads: the list is rebuilt on the window's thread, once its Load has counted every probe.
+            If Threading.Thread.CurrentThread.IsThreadPoolThread Then
+                BeginInvoke(New AsyncCallback(AddressOf endLoadFromDeviceCallback), ar)
+                Return
+            End If
             Dim deleg As MfpAccessAsyncDelegate = ar.AsyncState
             Dim mObj As CAbstractMfpAccess
             mObj = deleg.EndInvoke(ar)

@@ -49,7 +49,7 @@ Namespace Wizard.abbr
 
         ''' <summary>The page's device list (its first column the row's own text).</summary>
         Private Sub initListView()
-            m_ListViewControl = common.CDeviceListView.InitListView(ltvDeviceList, m_DeviceListSetting, "Status")
+            m_ListViewControl = common.CDeviceListView.InitListView(ltvDeviceList, m_DeviceListSetting, "DeleteCount", "UpdateCount", "AppendCount")
             RemoveHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
             AddHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
         End Sub

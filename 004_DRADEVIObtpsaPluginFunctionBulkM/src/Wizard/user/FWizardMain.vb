@@ -281,6 +281,11 @@ Namespace Wizard.user
         Private Sub endLoadFromDeviceCallback(ByVal ar As System.IAsyncResult)
             Dim WizardPanel As System.Windows.Forms.UserControl
             Try
+                ' The probes answer on worker threads: the list is rebuilt on the window's thread, once its Load has counted every probe.
+                If Threading.Thread.CurrentThread.IsThreadPoolThread Then
+                    BeginInvoke(New AsyncCallback(AddressOf endLoadFromDeviceCallback), ar)
+                    Return
+                End If
                 Dim deleg As MfpAccessAsyncDelegate = CType(ar.AsyncState, MfpAccessAsyncDelegate)
                 Dim mfpAccess As DRADEVIO.bt.psa.v3.Library.Sdk2Com.CAbstractMfpAccess = deleg.EndInvoke(ar)
 

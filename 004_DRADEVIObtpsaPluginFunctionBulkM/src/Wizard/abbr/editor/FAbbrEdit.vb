@@ -109,7 +109,9 @@ Namespace Wizard.abbr.editor
                 Dim path As String = Fields(index).Path
                 m_FieldBoxes(index).Text = commonValue(Function(abbr) CStr(getValue(abbr, path)))
             Next
-            chkSync.Checked = IsSync
+            ' A new entry goes to every device: it is synced.
+            chkSync.Checked = IsSync OrElse IsAppendMode
+            chkSync.Enabled = Not IsAppendMode
         End Sub
 
         ''' <summary>The value all entries hold alike, "" where they differ.</summary>

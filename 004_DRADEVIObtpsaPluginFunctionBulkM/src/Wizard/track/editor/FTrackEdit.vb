@@ -73,7 +73,9 @@ Namespace Wizard.track.editor
             txtPassword.Text = commonValue(Function(track) track.TrackSetting.TrackPassword)
             txtTrackInfomation.Text = commonValue(Function(track) track.TrackSetting.TrackInfo)
             txtTrackName.Enabled = Not PasswordOnly
-            chkSync.Checked = IsSync
+            ' A new track goes to every device: it is synced.
+            chkSync.Checked = IsSync OrElse IsAppendMode
+            chkSync.Enabled = Not IsAppendMode
         End Sub
 
         Private Function commonValue(ByVal valueOf As Func(Of CTrackInfo, String)) As String
