@@ -205,7 +205,8 @@ Namespace GUI.Main
                      CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AuthUserType, _
                      CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AddressRootType, _
                      CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, _
-                     CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AddressGroupType
+                     CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AddressGroupType, _
+                     CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AddressProgramType
                     Return True
             End Select
             Return False
@@ -227,6 +228,8 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpAbbrSetting(info, device, m_ParameterInfo)
                 Case CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AddressGroupType
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
+                Case CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AddressProgramType
+                    Return New MdiChild.AddressSetting.MfpProgramKeySetting(info, device, m_ParameterInfo)
             End Select
             Return Nothing
         End Function

@@ -4,6 +4,8 @@ Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 #ElseIf IT5PH33PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
+#ElseIf GSMIOPPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
 #End If

@@ -5,6 +5,8 @@ Imports System.Windows.Forms
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
 #ElseIf IOPPH20PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+#ElseIf GSMIOPPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
 #ElseIf IOPPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
 #ElseIf ICARUSPH10PLUGIN Then

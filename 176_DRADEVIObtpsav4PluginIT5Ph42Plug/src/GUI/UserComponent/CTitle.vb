@@ -9,6 +9,10 @@ Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Define.Objects.Defines.Parameter.CDef
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define.Objects.Defines.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define.Objects.Defines.Parameter.CDefineItem
+#ElseIf GSMIOPPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
+Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Define.Objects.Defines.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Define.Objects.Defines.Parameter.CDefineItem
 #ElseIf IOPPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Define.Objects.Defines.Parameter
@@ -54,7 +58,7 @@ Namespace GUI.UserComponent
 
     End Sub
 
-#If Not GARTALIA AndAlso Not IOPPH20PLUGIN AndAlso Not IOPPH10PLUGIN AndAlso Not ICARUSPH10PLUGIN AndAlso Not AMRPH10PLUGIN AndAlso Not IT5PH33PLUGIN Then
+#If Not GARTALIA AndAlso Not IOPPH20PLUGIN AndAlso Not IOPPH10PLUGIN AndAlso Not ICARUSPH10PLUGIN AndAlso Not AMRPH10PLUGIN AndAlso Not IT5PH33PLUGIN AndAlso Not GSMIOPPH10PLUGIN Then
         '
         ' Display necessary satus
         '

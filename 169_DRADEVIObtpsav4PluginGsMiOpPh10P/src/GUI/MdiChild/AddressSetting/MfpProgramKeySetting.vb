@@ -203,7 +203,7 @@ Public Class MfpProgramKeySetting
 
         ' Updates an existing row in place. The row must have one subitem per visible column as
         ' built by DispListView; if column visibility changes, the list has to be rebuilt first.
-        objProgramKey = Me(GetObjectIndex(objListViewItem))
+        objProgramKey = Me.[GetObject](GetObjectIndex(objListViewItem))
         With objListViewItem
             .ImageIndex = UCtlIconListAddress.GetImageIndex(objProgramKey)
             intSubItemIndex = 0
@@ -270,7 +270,7 @@ Public Class MfpProgramKeySetting
         Dim intEmptyStatusUnder As CParameterInfo.DataEmptyStatus
         Dim intExistStatus As CParameterInfo.DataExistStatus
 
-        ' With no selection, every button is disabled. For one row: an Erase_Data row cannot be
+        ' With no selection, every button is disabled. For one row: an Deleted row cannot be
         ' edited or pasted into, and a registered row can be deleted and copied. An empty row
         ' accepts paste only when copied data exists and fits from the selection downward. For
         ' several rows: edit needs every key to be an entry with an enabled send mode, and delete
@@ -286,7 +286,7 @@ Public Class MfpProgramKeySetting
                 '1項目選択
                 Call GetSelectedRowStatus(intEmptyStatusAll, intEmptyStatusUnder, intExistStatus, blnAllEdited, blnEnable)
                 Dim objProgramKey As CProgramKey = Me.SelectedObject(0)
-                If Me.SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Erase_Data Then
+                If Me.SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     Call SetEnabledEditButton(False)
                 Else
                     Call SetEnabledEditButton(blnEnable)
@@ -299,7 +299,7 @@ Public Class MfpProgramKeySetting
                 Else
                     Call SetEnabledDeleteButton(False)
                     Call SetEnabledCopyButton(False)
-                    If Me.SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Erase_Data Then
+                    If Me.SelectedObject(0).EditFlag = CEnumDefine.EEditFlag.Deleted Then
                         Call SetEnabledPasteButton(False)
                     Else
                         Call SetEnabledPasteButton(IsExistCopyData(intEmptyStatusUnder))
@@ -487,7 +487,7 @@ Public Class MfpProgramKeySetting
         ' 選択位置から以降の件数を求める
         Dim intSelectIndex As Integer = Me.lstProgramKey.SelectedIndices(0)
         For intIndex = intSelectIndex To Me.lstProgramKey.Items.Count - 1
-            objProgramKey = Me(GetObjectIndex(Me.lstProgramKey.Items(intIndex)))
+            objProgramKey = Me.[GetObject](GetObjectIndex(Me.lstProgramKey.Items(intIndex)))
             If Not objProgramKey.IsExist Then
                 intEmptyCount += 1
             End If
@@ -642,25 +642,25 @@ Public Class MfpProgramKeySetting
     Private Function CreateOriginalInfo(ByVal intIndex As Integer, ByVal objEditProgramKey As CProgramKey) As CProgramKey
         ' Builds the baseline that an edit is compared with to choose the new EditFlag. Two cases
         ' give a defaulted copy of the edited key carrying the original flag: a slot flagged
-        ' Insert_Data in DeviceDataB02, and a No_Data slot whose edit is Erase_Data. In those
+        ' NotRegistered in DeviceDataB02, and a Registered slot whose edit is Deleted. In those
         ' cases the edit is measured against a blank slot. Otherwise the baseline is a copy of the
         ' DeviceDataB02 entry at the same index.
         Dim objProgramKey As CProgramKey
         ' フラグによってオリジナルデータを作成
         Select Case GetOriginalInfo(intIndex).EditFlag
-            Case CEnumDefine.EEditFlag.Insert_Data
+            Case CEnumDefine.EEditFlag.NotRegistered
                 ' 追加用フラグの場合は編集データをコピーし再設定する
                 objProgramKey = objEditProgramKey.Copy
                 Utility.CProgramKey.SettingDefault(objProgramKey)
-                objProgramKey.EditFlag = CEnumDefine.EEditFlag.Insert_Data
+                objProgramKey.EditFlag = CEnumDefine.EEditFlag.NotRegistered
                 Return objProgramKey
-            Case CEnumDefine.EEditFlag.No_Data
+            Case CEnumDefine.EEditFlag.Registered
                 Select Case objEditProgramKey.EditFlag
-                    Case CEnumDefine.EEditFlag.Erase_Data
+                    Case CEnumDefine.EEditFlag.Deleted
                         ' 編集対象データを削除にした場合は追加用データの型とする
                         objProgramKey = objEditProgramKey.Copy
                         Utility.CProgramKey.SettingDefault(objProgramKey)
-                        objProgramKey.EditFlag = CEnumDefine.EEditFlag.No_Data
+                        objProgramKey.EditFlag = CEnumDefine.EEditFlag.Registered
                         Return objProgramKey
                 End Select
                 Return GetOriginalInfo(intIndex).Copy
@@ -710,7 +710,7 @@ Public Class MfpProgramKeySetting
                     End If
 
                     ' The comparison baseline is built after EditProgramKey is set, because for
-                    ' Insert_Data and erased slots it is derived from the edited key itself.
+                    ' NotRegistered and erased slots it is derived from the edited key itself.
                     Dim objProgramKey As CProgramKey = CreateOriginalInfo(intEditIndex, .EditProgramKey)
 
                     .OriginalProgramKey = objProgramKey
@@ -728,17 +728,17 @@ Public Class MfpProgramKeySetting
                             End If
                         End If
                         ' An unchanged key keeps the original flag. A changed key becomes
-                        ' Edit_Data if the original was No_Data, and Edit_Insert_Data if it was
-                        ' Insert_Data. Any other original flag leaves whatever flag the edited
+                        ' Modified if the original was Registered, and Appended if it was
+                        ' NotRegistered. Any other original flag leaves whatever flag the edited
                         ' copy already has.
                         If .EditProgramKey.Equals(objProgramKey) Then
                             .EditProgramKey.EditFlag = enuEditFlag
                         Else
                             Select Case enuEditFlag
-                                Case CEnumDefine.EEditFlag.No_Data
-                                    .EditProgramKey.EditFlag = CEnumDefine.EEditFlag.Edit_Data
-                                Case CEnumDefine.EEditFlag.Insert_Data
-                                    .EditProgramKey.EditFlag = CEnumDefine.EEditFlag.Edit_Insert_Data
+                                Case CEnumDefine.EEditFlag.Registered
+                                    .EditProgramKey.EditFlag = CEnumDefine.EEditFlag.Modified
+                                Case CEnumDefine.EEditFlag.NotRegistered
+                                    .EditProgramKey.EditFlag = CEnumDefine.EEditFlag.Appended
                             End Select
                         End If
                         ' The edited copy replaces the slot only after OK; until then the
@@ -774,7 +774,7 @@ Public Class MfpProgramKeySetting
                         Dim intSelectedIndex As Integer = SelectedObjectIndex(intLoop)
                         intSelectedIndexes(intLoop) = intSelectedIndex
 
-                        ' Built before the refer fields are changed below, since for Insert_Data
+                        ' Built before the refer fields are changed below, since for NotRegistered
                         ' and erased slots it is copied from this same object. objProgramKey is
                         ' the live object and is changed in place.
                         Dim objOriginalInfo As CProgramKey = CreateOriginalInfo(intSelectedIndex, objProgramKey)
@@ -793,10 +793,10 @@ Public Class MfpProgramKeySetting
                             objProgramKey.EditFlag = enuEditFlag
                         Else
                             Select Case enuEditFlag
-                                Case CEnumDefine.EEditFlag.No_Data
-                                    objProgramKey.EditFlag = CEnumDefine.EEditFlag.Edit_Data
-                                Case CEnumDefine.EEditFlag.Insert_Data
-                                    objProgramKey.EditFlag = CEnumDefine.EEditFlag.Edit_Insert_Data
+                                Case CEnumDefine.EEditFlag.Registered
+                                    objProgramKey.EditFlag = CEnumDefine.EEditFlag.Modified
+                                Case CEnumDefine.EEditFlag.NotRegistered
+                                    objProgramKey.EditFlag = CEnumDefine.EEditFlag.Appended
                             End Select
                         End If
                         Me.[GetObject](intSelectedIndex) = objProgramKey
@@ -906,15 +906,15 @@ Public Class MfpProgramKeySetting
                 With objProgramKey
                     ' 選択レコードの状態によってフラグを設定
                     Select Case .EditFlag
-                        Case CEnumDefine.EEditFlag.Edit_Data, CEnumDefine.EEditFlag.No_Data
+                        Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
                             ' 登録済データの場合
-                            .EditFlag = CEnumDefine.EEditFlag.Erase_Data
-                        Case CEnumDefine.EEditFlag.Edit_Insert_Data
+                            .EditFlag = CEnumDefine.EEditFlag.Deleted
+                        Case CEnumDefine.EEditFlag.Appended
                             ' 追加したデータの場合
-                            .EditFlag = CEnumDefine.EEditFlag.Insert_Data
-                        Case CEnumDefine.EEditFlag.Auth_Data, CEnumDefine.EEditFlag.Enable_Data
+                            .EditFlag = CEnumDefine.EEditFlag.NotRegistered
+                        Case CEnumDefine.EEditFlag.OnError, CEnumDefine.EEditFlag.OnErrorDuplicate
                             ' 追加時に参照だった場合
-                            .EditFlag = CEnumDefine.EEditFlag.Insert_Data
+                            .EditFlag = CEnumDefine.EEditFlag.NotRegistered
                     End Select
                     .Name = ""
                     .SendConfiguration.AddressInfo.SendMode = "None"
@@ -1023,7 +1023,7 @@ Public Class MfpProgramKeySetting
             Me.m_DeviceInfo.DeviceData.Address.ProgramKeyCollection(intObjectIndex) = objPasteProgramKeyCollection(intIndex).Copy
             objProgramKey = Me.m_DeviceInfo.DeviceData.Address.ProgramKeyCollection(intObjectIndex)
 
-            objProgramKey.EditFlag = CEnumDefine.EEditFlag.Edit_Insert_Data
+            objProgramKey.EditFlag = CEnumDefine.EEditFlag.Appended
             objProgramKey.KeyNo = strProgramKeyNumber
             objProgramKey.SendConfiguration.AddressInfo.SmimeSetting.AddressNo = strProgramKeyNumber
             ' 2013/04/03 ADD START

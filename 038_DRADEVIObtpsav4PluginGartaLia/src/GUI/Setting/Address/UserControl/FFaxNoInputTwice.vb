@@ -1,5 +1,7 @@
 #If IOPPH20PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+#ElseIf GSMIOPPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
 #ElseIf IOPPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
 #ElseIf AMRPH10PLUGIN Then

@@ -2,6 +2,10 @@
 Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.UserComponent
 Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define.Objects.Address.CAbbr
+#ElseIf GSMIOPPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Define.Objects.Address.CAbbr
 #ElseIf IOPPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.UserComponent

@@ -1,5 +1,7 @@
 #If IOPPH20PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
+#ElseIf GSMIOPPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV345
 #ElseIf IOPPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
 #Else

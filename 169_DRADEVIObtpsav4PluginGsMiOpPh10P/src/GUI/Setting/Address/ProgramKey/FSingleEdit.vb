@@ -1,7 +1,7 @@
 Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.GUI.Setting.Address.UserControl
 Imports DRADEVIO.bt.psa.v4.PSLibrary.Util
-Imports DRADEVIO.bt.psa.v4.DataObjectV345.CDevice
+Imports DRADEVIO.bt.psa.v4.DataObjectV345
 Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device.Address
 Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Define.Objects.Defines.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Define
@@ -568,10 +568,10 @@ Namespace GUI.Setting.Address.ProgramKey
                     .ScanConfiguration.OriginalSize.Dimension.X = "30"
                     .ScanConfiguration.OriginalSize.Dimension.Y = "30"
 
-                    ' For IPAddressFax and SipFax on models other than AccurioPRO_Series, colour
+                    ' For IPAddressFax and SipFax on models other than a colour one, colour
                     ' is also fixed to Black with auto colour off. Every branch ends with Pdf.
                     If .WhatIsMySendMode = CEnumDefine.SendModeType.IPAddressFax OrElse .WhatIsMySendMode = CEnumDefine.SendModeType.SipFax Then
-                        If .WhatIsMyTargetModel = CEnumDefine.TargetModelType.AccurioPRO_Series Then
+                        If .WhatIsMyTargetModel = CEnumDefine.TargetModelType.Color Then
                             .ScanConfiguration.FileFormat = "Pdf"
                         Else
                             ' カラー

@@ -157,27 +157,27 @@ Namespace GUI.Setting.Address.UserControl
                 ' Only the send modes named below are listed; any other mode falls to Case Else
                 ' and is hidden.
                 Select Case eMySendMode
-                    Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.eScanToEmail, _
-                         DataObjectV345.Device.Common.CEnumDefine.SendModeType.eDestinationMailbox, _
-                         DataObjectV345.Device.Common.CEnumDefine.SendModeType.eDestinationFTP, _
-                         DataObjectV345.Device.Common.CEnumDefine.SendModeType.eDestinationSMB, _
-                         DataObjectV345.Device.Common.CEnumDefine.SendModeType.eDestinationFax, _
-                         DataObjectV345.Device.Common.CEnumDefine.SendModeType.eDestinationFaxWeb, _
-                         DataObjectV345.Device.Common.CEnumDefine.SendModeType.eFolderSaveDestinationPrivate, _
-                         DataObjectV345.Device.Common.CEnumDefine.SendModeType.eFolderSaveDestinationPublic
+                    Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.Email, _
+                         DataObjectV345.Device.Common.CEnumDefine.SendModeType.Box, _
+                         DataObjectV345.Device.Common.CEnumDefine.SendModeType.Ftp, _
+                         DataObjectV345.Device.Common.CEnumDefine.SendModeType.Smb, _
+                         DataObjectV345.Device.Common.CEnumDefine.SendModeType.Fax, _
+                         DataObjectV345.Device.Common.CEnumDefine.SendModeType.Ifax, _
+                         DataObjectV345.Device.Common.CEnumDefine.SendModeType.Box, _
+                         DataObjectV345.Device.Common.CEnumDefine.SendModeType.Box
                         Return True
                     ' These three types are shown only when the device reports support for them.
-                    Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.eIPFax  ' IPFAX
+                    Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.IPAddressFax  ' IPFAX
                         If Not myParameterInfo.IsSupportIPAddressFax(myDeviceInfo) Then
                             GoTo IPFAX
                         End If
                         Return True
-                    Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.eSIPFax  ' @SIP-FAX'
+                    Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.SipFax  ' @SIP-FAX'
                         If Not myParameterInfo.IsSupportSipFax(myDeviceInfo) Then
                             GoTo SIPFAX
                         End If
                         Return True
-                    Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.eWebdav '[WebDAV]'
+                    Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.WebDav '[WebDAV]'
                         If Not myParameterInfo.IsSupportWebDAV(myDeviceInfo) Then
                             GoTo WEBDAV
                         End If

@@ -6,6 +6,14 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting.Address.UserControl
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
+#ElseIf GSMIOPPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV345
+Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device.Address
+Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.GUI.Setting.Address.UserControl
+Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV345
 #ElseIf AMRPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV41
 Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.Address.Parameter

@@ -1,5 +1,7 @@
 #If IOPPH20PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address.Parameter
+#ElseIf GSMIOPPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device.Address.Parameter
 #ElseIf AMRPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.Address.Parameter
 #ElseIf IT5PH33PLUGIN Then

@@ -12,6 +12,13 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common
 Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
+#ElseIf GSMIOPPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Common
+Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
+Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device.Address
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV345
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Common
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library

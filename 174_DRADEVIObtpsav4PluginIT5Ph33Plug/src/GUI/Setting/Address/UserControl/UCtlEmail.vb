@@ -1,10 +1,12 @@
-' Plug-ins 176, 171 and 035 compile this file too, with IT5PH42PLUGIN, ICARUSPH10PLUGIN or DENEBRENNEVOPH10PLUGIN defined: their device data are V6.1.3's, V6.5's and V7.1's (MfpData).
+' Plug-ins 176, 171, 035 and 169 compile this file too, with IT5PH42PLUGIN, ICARUSPH10PLUGIN, DENEBRENNEVOPH10PLUGIN or GSMIOPPH10PLUGIN defined: their device data are V6.1.3's, V6.5's, V7.1's and V3.4.5's (MfpData).
 #If IT5PH42PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
 #ElseIf ICARUSPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
 #ElseIf DENEBRENNEVOPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
+#ElseIf GSMIOPPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV345
 #Else
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
 #End If

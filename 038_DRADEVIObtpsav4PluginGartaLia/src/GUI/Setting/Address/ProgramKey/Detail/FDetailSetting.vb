@@ -1,6 +1,9 @@
 #If IOPPH20PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
+#ElseIf GSMIOPPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV345
 #ElseIf IOPPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
