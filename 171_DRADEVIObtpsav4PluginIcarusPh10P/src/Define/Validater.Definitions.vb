@@ -1,7 +1,7 @@
 Namespace Define
     ''' <summary>
-    ''' The definitions this plug-in's text and page-name editors read besides those of 173's
-    ''' Validater (compiled here): like those, they hold no rule until the device's schemas are read.
+    ''' The definitions the title, text and page-name editors read besides those of 173's
+    ''' Validater (plug-ins 171, 172, 173 and 174 compile this file): like those, they hold no rule until the device's schemas are read.
     ''' </summary>
     Partial Public Class Validater
         Public Shared ReadOnly Property DefDevicePermanentSetting_Scan() As New Objects.DevicePermanentSetting.CScan
@@ -10,9 +10,18 @@ Namespace Define
 End Namespace
 
 Namespace Define.Objects.DevicePermanentSetting
-    ''' <summary>The definitions of the scan settings' mail texts.</summary>
+    ''' <summary>The definitions of the scan settings' mail titles and texts.</summary>
     Public Class CScan
+        Public Property SubjectInfoList() As New CSubjectInfoList
         Public Property ContentInfoList() As New CContentInfoList
+    End Class
+
+    Public Class CSubjectInfoList
+        Public Property SubjectInfo() As New CSubjectInfo
+    End Class
+
+    Public Class CSubjectInfo
+        Public Property SubjectTitle() As New CDefineItem
     End Class
 
     Public Class CContentInfoList

@@ -41,6 +41,10 @@ Namespace GUI.UserComponent
             PsaLabelAndText
             input
             INFO
+            ' The title, text and page-name editors' boxes, as 037's call them.
+            [String]
+            Popup
+            ieMultiLine
         End Enum
 
         Friend WithEvents txtData As New TextBox With {.Name = "txtData", .Dock = DockStyle.Fill}

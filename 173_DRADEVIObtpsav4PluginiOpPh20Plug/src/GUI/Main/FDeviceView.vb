@@ -212,7 +212,10 @@ Namespace GUI.Main
                      CiOpPh20PluginTypes.FunctionTreeNodeType.AddressRootType, _
                      CiOpPh20PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, _
                      CiOpPh20PluginTypes.FunctionTreeNodeType.AddressGroupType, _
-                     CiOpPh20PluginTypes.FunctionTreeNodeType.AddressProgramType
+                     CiOpPh20PluginTypes.FunctionTreeNodeType.AddressProgramType, _
+                     CiOpPh20PluginTypes.FunctionTreeNodeType.AddressTitleType, _
+                     CiOpPh20PluginTypes.FunctionTreeNodeType.AddressTextType, _
+                     CiOpPh20PluginTypes.FunctionTreeNodeType.AddressPrefixSuffixType
                     Return True
             End Select
             Return False
@@ -236,6 +239,12 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
                 Case CiOpPh20PluginTypes.FunctionTreeNodeType.AddressProgramType
                     Return New MdiChild.AddressSetting.MfpProgramKeySetting(info, device, m_ParameterInfo)
+                Case CiOpPh20PluginTypes.FunctionTreeNodeType.AddressTitleType
+                    Return New MdiChild.AddressSetting.MfpTitleSetting(info, device, m_ParameterInfo)
+                Case CiOpPh20PluginTypes.FunctionTreeNodeType.AddressTextType
+                    Return New MdiChild.AddressSetting.MfpTextSetting(info, device, m_ParameterInfo)
+                Case CiOpPh20PluginTypes.FunctionTreeNodeType.AddressPrefixSuffixType
+                    Return New MdiChild.AddressSetting.MfpPrefixSuffixSetting(info, device, m_ParameterInfo)
             End Select
             Return Nothing
         End Function

@@ -184,6 +184,15 @@ Public Class MfpTitleSetting
 
     End Sub
 
+    ''' <summary>
+    ''' Shows each row's state (its edit status, number and icon) from the data.
+    ''' </summary>
+    Private Sub setListViewItemStatus()
+        For Each objListViewItem As ListViewItem In lstTitle.Items
+            DispListViewItem(objListViewItem)
+        Next
+    End Sub
+
     Private Property [GetObject](ByVal intObjectIndex As Integer) As DataObjectV34.Device.AdminSetting.Permanent.Parameter.CSubjectSetting
         Get
             Return m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(intObjectIndex)

@@ -1,8 +1,18 @@
+Imports DRADEVIO.bt.psa.v4.Resource.Define
+#If IOPPH20PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define.Objects.Defines
+Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.AdminSetting.Permanent
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.UserComponent
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Define.Objects.Defines
 Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting.Permanent
-Imports DRADEVIO.bt.psa.v4.Resource.Define
 Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.GUI.UserComponent
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV401
+#End If
+
 Namespace GUI.Setting.Address.SubjectContext
 ''' <summary>
 ''' Dialog that edits one entry of EditScan.ContentSettingList, the one at EditIndex. The caller
@@ -15,7 +25,7 @@ Public Class FContentEdit
     Dim myParameterInfo As CParameterInfo
 
     'Sub New()時のデバイス情報
-    Dim myDeviceInfo As DataObjectV401.CDevice
+    Dim myDeviceInfo As MfpData.CDevice
 
     'メッセージ表示クラス
     Dim myMessageBox As CMessageBox
@@ -34,7 +44,7 @@ Public Class FContentEdit
     ''' not be Nothing.
     ''' </summary>
     Sub New(ByVal _ParameterInfo As CParameterInfo, _
-            ByVal _DeviceInfo As DataObjectV401.CDevice, _
+            ByVal _DeviceInfo As MfpData.CDevice, _
             ByVal _DefineItem As Define.Objects.Defines.Parameter.CDefineItem)
 
         ' 設計に必要。
@@ -78,7 +88,7 @@ Public Class FContentEdit
     ''' </summary>
     ''' <param name="_ParameterInfo">パラメータ情報</param>
     Private Sub myInit(ByVal _ParameterInfo As CParameterInfo, _
-                       ByVal _DeviceInfo As DataObjectV401.CDevice, _
+                       ByVal _DeviceInfo As MfpData.CDevice, _
                        ByVal _DefineItem As Define.Objects.Defines.Parameter.CDefineItem)
 
         ' パラメータ情報退避

@@ -19,7 +19,7 @@ Partial Class FSubjectEdit
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
     Friend WithEvents lblNecessary As System.Windows.Forms.Label
-    Friend WithEvents txtMailInfo As DRADEVIO.bt.psa.v4.Plugin.MitaLio.GUI.UserComponent.PsaInputText
+    Friend WithEvents txtMailInfo As GUI.UserComponent.PsaInputText
     Friend WithEvents pnlButtons As System.Windows.Forms.Panel
     Friend WithEvents btnOK As System.Windows.Forms.Button
     Friend WithEvents lnkHelp As System.Windows.Forms.LinkLabel
@@ -33,7 +33,7 @@ Partial Class FSubjectEdit
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Me.lblNecessary = New System.Windows.Forms.Label
-        Me.txtMailInfo = New DRADEVIO.bt.psa.v4.Plugin.MitaLio.GUI.UserComponent.PsaInputText
+        Me.txtMailInfo = New GUI.UserComponent.PsaInputText
         Me.pnlButtons = New System.Windows.Forms.Panel
         Me.btnOK = New System.Windows.Forms.Button
         Me.lnkHelp = New System.Windows.Forms.LinkLabel

@@ -1,6 +1,12 @@
+#If IOPPH20PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define.Objects.Defines.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Utility
+Imports DRADEVIO.bt.psa.v4.DataObjectV34
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Define.Objects.Defines.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Utility
 Imports DRADEVIO.bt.psa.v4.DataObjectV401
+#End If
 
 Namespace GUI.Setting.Address.SubjectContext
 ''' <summary>
@@ -91,7 +97,7 @@ Public Class FSubjectEdit
 
         'コントロール
         txtMailInfo.InitControl(_DefineItem, _
-                                DRADEVIO.bt.psa.v4.Plugin.MitaLio.GUI.UserComponent.PsaInputText.ControlType.String, _
+                                GUI.UserComponent.PsaInputText.ControlType.String, _
                                 lblTitle_Acs, lblNecessary, ttlMailAddInfo)
         'コントロールに必須マークを追加
         lblTitle_Acs.Text = lblTitle_Acs.Text.Insert(lblTitle_Acs.Text.Length - 1, "*")
