@@ -19,8 +19,9 @@
 '     with a Max attribute the list takes no entry beyond that many, as a full device refuses it;
 ' A Set that carries a file stores the file with its payload; a Get of the same family whose
 ' fields all match those of a stored file returns the payload and the file.
-' Login and ConfirmConnect check the administrator password of the data file, and so does
-' ConfirmAdmin (OpenAPI 1.0) by its Password element; Login hands out an
+' Login checks the administrator password of the data file, and so does ConfirmAdmin (OpenAPI
+' 1.0) by its Password element (ConfirmConnect, which the SdkLibs send first, is answered for
+' the OpenAPI user, which this device has none of); Login hands out an
 ' auth key that every later request with OperatorInfo/AuthKey must carry; EnterDeviceLock hands
 ' out the lock key that a request's LockKey must match. SetPackageData keeps the uploaded package;
 ' with StartFlag On and ReportInfo Enable On the kept packages are reported to the PC
@@ -116,15 +117,17 @@ Public Class DeviceState
 
             Dim reply As New DeviceReply
             Select Case name
-                Case "AppReqConfirmConnect", "AppReqLogin"
+                Case "AppReqConfirmConnect"
+                    ' Its PasswordMismatch is the OpenAPI user's (the request header's), which the
+                    ' SdkLibs ask again in FCommunicationSetting; this device has no OpenAPI user. The
+                    ' administrator's password is checked at the login, which asks it again.
+                Case "AppReqLogin"
                     If TextOf(operatorInfo, "UserType") <> "Admin" OrElse TextOf(operatorInfo, "Password") <> AdminPassword Then
                         Return Fault(PasswordMismatch, "The administrator password does not match.")
                     End If
-                    If name = "AppReqLogin" Then
-                        Dim key As String = Guid.NewGuid().ToString("N")
-                        m_Sessions.Add(key)
-                        reply.Content.Add(MakeElement("AuthKey", key))
-                    End If
+                    Dim key As String = Guid.NewGuid().ToString("N")
+                    m_Sessions.Add(key)
+                    reply.Content.Add(MakeElement("AuthKey", key))
                 Case "AppReqConfirmAdmin"
                     If TextOf(message, "Password") <> AdminPassword Then
                         Return Fault(PasswordMismatch, "The administrator password does not match.")

@@ -169,6 +169,24 @@ Public Class Plugin168Tests
         Assert.False(result)
         Answering(Sub() result = plugin.ConfirmAdmin(Password, Nothing))
         Assert.True(result)
+
+        ' A wrong password, then the right one typed twice in the dialog that asks again: accepted.
+        Dim asked As New List(Of String)
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   For Each form As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible AndAlso f.AcceptButton IsNot Nothing).ToList()
+                                       asked.Add(form.Name)
+                                       For Each box As Control In form.Controls.Find("txtPassword", True).Concat(form.Controls.Find("txtPasswordConfirm", True))
+                                           box.Text = Password
+                                       Next
+                                       form.AcceptButton.PerformClick()
+                                   Next
+                               End Sub
+        timer.Start()
+        result = plugin.ConfirmAdmin("wrong", Nothing)
+        timer.Stop()
+        Assert.Equal({"AdminPasswordInputView"}, asked)
+        Assert.True(result)
     End Sub
 
     <Fact>

@@ -61,9 +61,9 @@ Public Class SdkLibV322Tests
     End Sub
 
     <Fact>
-    Public Sub WrongAdminPasswordEndsInAConnectErrorAfterTheSettingsDialog()
-        ' The device refuses the connection; the sequence asks for the communication settings
-        ' (answered with OK as they stand, as a user would) and connects once more.
+    Public Sub WrongAdminPasswordEndsInALoginErrorAfterThePasswordDialog()
+        ' The device refuses the login; the sequence asks for the administrator password again
+        ' (answered with OK as it stands, as a user would) and logs in once more.
         Dim asked As New List(Of String)
         Dim answer As New Timer With {.Interval = 100}
         AddHandler answer.Tick, Sub()
@@ -79,8 +79,8 @@ Public Class SdkLibV322Tests
         answer.Stop()
 
         Assert.False(lc.LoadResult)
-        Assert.Equal(CSdkSequence.ESDKLIBERROR.CONNECT, lc.LastError)
-        Assert.Equal({"FCommunicationSetting"}, asked)
+        Assert.Equal(CSdkSequence.ESDKLIBERROR.LOGIN, lc.LastError)
+        Assert.Equal({"AdminPasswordInputView"}, asked)
     End Sub
 
     <Fact>

@@ -111,11 +111,11 @@ Public Class SdkLibV41Tests
     End Function
 
     <Fact>
-    Public Sub ConfirmAdminWithAWrongPasswordFailsToConnect()
+    Public Sub ConfirmAdminWithAWrongPasswordFailsToLogIn()
         Dim controller As CConfirmAdminController = ConfirmAdmin("wrong")
 
         Assert.False(controller.LoadResult)
-        Assert.Equal(CSdkSequence.ESDKLIBERROR.CONNECT, controller.LastError)
+        Assert.Equal(CSdkSequence.ESDKLIBERROR.LOGIN, controller.LastError)
     End Sub
 
 End Class

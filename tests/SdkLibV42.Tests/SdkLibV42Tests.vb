@@ -119,11 +119,11 @@ Public Class SdkLibV42Tests
     End Sub
 
     <Fact>
-    Public Sub ConfirmAdminWithAWrongPasswordFailsToConnect()
+    Public Sub ConfirmAdminWithAWrongPasswordFailsToLogIn()
         Dim controller As CConfirmAdminController = ConfirmAdmin("wrong")
 
         Assert.False(controller.LoadResult)
-        Assert.Equal(CSdkSequence.ESDKLIBERROR.CONNECT, controller.LastError)
+        Assert.Equal(CSdkSequence.ESDKLIBERROR.LOGIN, controller.LastError)
     End Sub
 
 End Class

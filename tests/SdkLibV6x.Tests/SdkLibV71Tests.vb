@@ -59,7 +59,7 @@ Public Class SdkLibV71Tests
 
     <Theory>
     <InlineData("12345678", True, CSdkSequence.ESDKLIBERROR.NO_ERROR)>
-    <InlineData("wrong", False, CSdkSequence.ESDKLIBERROR.CONNECT)>
+    <InlineData("wrong", False, CSdkSequence.ESDKLIBERROR.LOGIN)>
     Public Sub ConfirmAdminAcceptsOnlyTheAdminPassword(ByVal password As String, ByVal accepted As Boolean, ByVal expected As CSdkSequence.ESDKLIBERROR)
         Dim controller As CConfirmAdminController = Nothing
         StandInDevice.OnUiThread(Sub()

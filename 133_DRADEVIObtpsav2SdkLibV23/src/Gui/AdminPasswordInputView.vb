@@ -2,8 +2,9 @@
 Namespace Gui
 
     ''' <summary>
-    ''' Asks again for the device's administrator password (twice, to confirm). OK hands back a
-    ''' copy of DeviceManagementInfo with the password and the choice to save it.
+    ''' Asks again for the device's administrator password (twice, to confirm). OK writes the
+    ''' password and the choice to save it into the DeviceManagementInfo it was given (its callers
+    ''' read it back from there or from this property).
     ''' </summary>
     Public Class AdminPasswordInputView
         Inherits Form
@@ -50,7 +51,7 @@ Namespace Gui
                 Return m_DeviceManagementInfo
             End Get
             Set(ByVal value As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo)
-                m_DeviceManagementInfo = value.Copy()
+                m_DeviceManagementInfo = value
                 lblDeviceAddr.Text = value.HostAddress
                 chkSave.Checked = value.AdminInfo.SavePassword
             End Set

@@ -3,7 +3,8 @@ Namespace Gui
 
     ''' <summary>
     ''' Asks for the device's OpenAPI user name and password (the password twice) after the
-    ''' device refused them. OK hands back a copy of DeviceManagementInfoData holding them.
+    ''' device refused them. OK writes them into the DeviceManagementInfoData it was given (its
+    ''' callers read it back from there or from this property).
     ''' </summary>
     Public Class FCommunicationSetting
         Inherits Form
@@ -53,7 +54,7 @@ Namespace Gui
                 Return m_DeviceManagementInfo
             End Get
             Set(ByVal value As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo)
-                m_DeviceManagementInfo = value.Copy()
+                m_DeviceManagementInfo = value
                 lblDeviceAddr.Text = value.HostAddress
                 txtOpenApiUserName.Text = value.OpenApiInfo.OpenApiUserName
                 chkSavePassword.Checked = value.OpenApiInfo.SaveOpenApiUserPassword
