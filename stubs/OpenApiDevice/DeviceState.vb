@@ -273,7 +273,7 @@ Public Class DeviceState
                     For Each kept As XmlNode In group.SelectNodes(group.GetAttribute("List"))
                         number = Math.Max(number, CInt(Val(TextOf(kept, keyName))))
                     Next
-                    Dim key As XmlNode = copy.SelectSingleNode(keyName)
+                    Dim key As XmlNode = copy.SelectSingleNode("*[local-name()='" & keyName & "']")
                     If key Is Nothing Then key = copy.AppendChild(m_Data.CreateElement(keyName))
                     key.InnerText = (number + 1).ToString()
                 End If

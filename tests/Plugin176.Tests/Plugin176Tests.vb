@@ -383,8 +383,21 @@ Public Class Plugin176Tests
         Assert.Equal({"FWizardMain", "FWizardMain"}, asked)
         Assert.Equal(CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, view.TargetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
 
+        ' Then a track added in the same window (the default track template, then its editor) is written:
+        ' the device numbers it, after the tracks it holds.
+        Dim trackView As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
+        Answering(Sub() Find(Of Button)(trackView, "btnAdd_AcsD").PerformClick(),
+                  Sub(dialog)
+                      If dialog.Name <> "FEdit" Then Return
+                      Find(Of TextBox)(dialog, "txtTrackID").Text = "303"
+                      Find(Of TextBox)(dialog, "txtTrackName").Text = "Design"
+                  End Sub)
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
         Dim reopened As FDeviceView = Open(NewPlugin())
         Assert.Equal(CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, reopened.TargetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
+        Dim design As CTrackInfo = Assert.Single(reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo), Function(t) t.TrackSetting.TrackName = "Design")
+        Assert.Equal("3", design.TrackSetting.TrackID)
     End Sub
 
     ''' <summary>Clicks a menu item of the window (its name is the tail of its text's resource key).</summary>

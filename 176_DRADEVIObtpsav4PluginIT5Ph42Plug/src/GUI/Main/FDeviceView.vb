@@ -386,8 +386,7 @@ Namespace GUI.Main
             Dim wizard As New ChangeAuthMode.CWizardControl(Me.TargetDeviceManagementInfo, Me.TargetDevice, GetTemplate(), Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath, False)
             If Not wizard.Execute() Then Return
             Me.TargetDeviceManagementInfo = wizard.ResultManagementInfo
-            Me.TargetDevice = wizard.ResultDevice
-            BuildFunctionTree()
+            LoadDevice()
         End Sub
 
         Private Sub EditMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditAdd.Click, mnuEditModify.Click, mnuEditRemove.Click, mnuEditCopy.Click, mnuEditPaste.Click, mnuEditSearch.Click, mnuEditSetDefault.Click, mnuListColumnSetting.Click
