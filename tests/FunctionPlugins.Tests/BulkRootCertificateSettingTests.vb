@@ -37,10 +37,25 @@ Public Class BulkRootCertificateSettingTests
             Assert.True(wizard.Execute(), String.Join(",", driver.Pages) & String.Join(",", driver.Messages))
         End Using
 
-        Dim read As New Sequence.CGetRootCertificateSetting(New BackgroundWorker, m_Folder) With {.HostAddress = devices(0).HostAddress, .AdminPassword = devices(0).AdminInfo.Password, .TargetDevice = New CDevice}
+        Assert.Contains("Test Root", Certificates(devices(0).AdminInfo.Password))
+    End Sub
+
+    ''' <summary>The subjects of the certificates the device holds, as read back from it.</summary>
+    Private Function Certificates(ByVal password As String) As IEnumerable(Of String)
+        Dim read As New Sequence.CGetRootCertificateSetting(New BackgroundWorker, m_Folder) With {.HostAddress = "127.0.0.1:" & m_Device.Port, .AdminPassword = password, .TargetDevice = New CDevice}
         Assert.True(read.Execute())
-        Dim certs = read.TargetDevice.DeviceDataB02.DeviceAdminSetting.ExternalCertificateInfoList.Cast(Of CExternalCertificateInfo)()
-        Assert.Contains("Test Root", certs.Select(Function(c) c.ExternalCertificateDetails.Subject.CommonName))
+        Return read.TargetDevice.DeviceDataB02.DeviceAdminSetting.ExternalCertificateInfoList.Cast(Of CExternalCertificateInfo)().Select(Function(c) c.ExternalCertificateDetails.Subject.CommonName)
+    End Function
+
+    <Fact>
+    Public Sub ACertificateReadFromTheDeviceIsDeletedThroughTheWizard()
+        Dim devices = BulkConfigFileSettingTests.DeviceList({m_Device})
+        devices(0).LoadConfigList.Add(New DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CLoadConfig(DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine.EFunction.RootCertificateExport))
+        Dim wizard As New CWizardControl(devices, Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption)
+        Using driver As New WizardDriver With {.AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD, .DeleteRow = "Factory Root"}
+            Assert.True(wizard.Execute(), String.Join(",", driver.Pages) & String.Join(",", driver.Messages))
+        End Using
+        Assert.DoesNotContain("Factory Root", Certificates(BulkConfigFileSettingTests.ADMIN_PASSWORD))
     End Sub
 
     <Fact>

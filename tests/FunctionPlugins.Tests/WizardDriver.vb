@@ -45,6 +45,8 @@ Friend Class WizardDriver
     Public CardId As String = ""
     ''' <summary>Whether the user wizard's edit page imports card IDs (FeliCa) from FilePath for the users listed.</summary>
     Public ImportCards As Boolean
+    ''' <summary>The row (by the text of one of its columns) that a page with a Delete button deletes before going on.</summary>
+    Public DeleteRow As String = ""
 
     Public Sub New()
         AddHandler m_Timer.Tick, AddressOf Answer
@@ -209,6 +211,15 @@ Friend Class WizardDriver
                     Pages.Add(page.GetType().Name)
                     If page.GetType().Name = CancelOn Then
                         Click(dialog, Find(dialog, "btnCancel"))
+                        Return
+                    End If
+                    If DeleteRow.Length > 0 AndAlso Find(page, "btnDelete_Acs") IsNot Nothing Then
+                        Dim rows As ListView = CType(Find(page, "ltvDeviceList"), ListView)
+                        For Each item As ListViewItem In rows.Items
+                            item.Selected = item.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Any(Function(cell) cell.Text = DeleteRow)
+                        Next
+                        GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(rows, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+                        Click(dialog, Find(page, "btnDelete_Acs"))
                         Return
                     End If
                     ' The first page that has a file to pick opens its file dialog; a page that

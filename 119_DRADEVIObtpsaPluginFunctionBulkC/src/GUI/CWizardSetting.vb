@@ -49,19 +49,19 @@ Namespace Global.DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
 
         Public ReadOnly Property AbbrCount As Integer
             Get
-                Return SourceDeviceV30B.DeviceDataB02.Address.AbbrCollection.Count
+                Return SourceDeviceV30B.GetAbbrCount()
             End Get
         End Property
 
         Public ReadOnly Property GroupCount As Integer
             Get
-                Return SourceDeviceV30B.DeviceDataB02.Address.GroupAbbrCollection.Count
+                Return SourceDeviceV30B.GetGroupAbbrCount()
             End Get
         End Property
 
         Public ReadOnly Property ProgramCount As Integer
             Get
-                Return SourceDeviceV30B.DeviceDataB02.Address.ProgramKeyCollection.Count
+                Return SourceDeviceV30B.GetProgramKeyCount()
             End Get
         End Property
 

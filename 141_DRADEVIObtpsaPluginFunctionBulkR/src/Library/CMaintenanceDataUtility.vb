@@ -78,7 +78,7 @@ Namespace Library
                     ' slot then gets relations (device 0, entry 1) and (device 1, entry 0).
                     listIndex = HashListFromExCertNumber.IndexOfKey(key)
                     '編集状態設定なしなので
-                    ExCertInfo.EditFlag = DataObjectV30B.Device.Common.CEnumDefine.EEditFlag.CheckUpdate
+                    ExCertInfo.EditFlag = DataObjectV30B.Device.Common.CEnumDefine.EEditFlag.NoEdit
                     ' When several devices hold the same key, the entry from the last device read
                     ' fills the slot.
                     _MaintenanceDevice.DeviceDataB02.DeviceAdminSetting.ExternalCertificateInfoList.Item(CInt(listIndex)) = ExCertInfo
@@ -205,7 +205,7 @@ Namespace Library
 
         ''' <summary>
         ''' Builds a device holding only the entries to write to originalDevice. Unsynced entries
-        ''' flagged CheckUpdate are left out.
+        ''' flagged NoEdit (as loaded) are left out.
         ''' </summary>
         Public Shared Function MakeWriteExCertInfoDevice(ByVal originalDevice As DataObjectV30B.CDevice, ByVal MaintenanceDevice As MaintenanceData.CMaintenanceDevice) As DataObjectV30B.CDevice
             Dim CommitFlag As Boolean
@@ -225,8 +225,8 @@ Namespace Library
                     Continue For
                 End If
                 ' A set DataSync(ii) means the slot is sent to this device even when its flag is
-                ' CheckUpdate.
-                If _TempExCertInfo.EditFlag = DataObjectV30B.Device.Common.CEnumDefine.EEditFlag.CheckDelete _
+                ' NoEdit.
+                If _TempExCertInfo.EditFlag = DataObjectV30B.Device.Common.CEnumDefine.EEditFlag.Delete _
                     OrElse _TempExCertInfo.EditFlag = DataObjectV30B.Device.Common.CEnumDefine.EEditFlag.NONE _
                     OrElse CommitFlag = True Then
 
@@ -325,8 +325,8 @@ Namespace Library
 
                 Dim _ExCertInfo As DataObjectV30B.Device.AdminSetting.ExternalCertificateInfo.CExternalCertificateInfo
                 _ExCertInfo = MaintenanceDevice.DeviceData.DeviceAdminSetting.ExternalCertificateInfoList.Item(ii)
-                ' Only slots flagged CheckDelete count, each adding this host's relation count.
-                If _ExCertInfo.EditFlag = DataObjectV30B.Device.Common.CEnumDefine.EEditFlag.CheckDelete Then
+                ' Only slots flagged Delete (the page's delete) count, each adding this host's relation count.
+                If _ExCertInfo.EditFlag = DataObjectV30B.Device.Common.CEnumDefine.EEditFlag.Delete Then
                     _RelationList = MaintenanceDevice.TargetRelationListList.Item(ii)
                     result += _RelationList.GetCount(hostAddress)
                 End If
@@ -342,8 +342,8 @@ Namespace Library
 
                 Dim _ExCertInfo As DataObjectV30B.Device.AdminSetting.ExternalCertificateInfo.CExternalCertificateInfo
                 _ExCertInfo = MaintenanceDevice.DeviceData.DeviceAdminSetting.ExternalCertificateInfoList.Item(ii)
-                ' NONE, not CheckUpdate, is counted as an update, because every entry is set to
-                ' CheckUpdate on load.
+                ' NONE, not NoEdit, is counted as an update, because every entry is set to
+                ' NoEdit on load.
                 If _ExCertInfo.EditFlag = DataObjectV30B.Device.Common.CEnumDefine.EEditFlag.NONE Then
                     _RelationList = MaintenanceDevice.TargetRelationListList.Item(ii)
                     result += _RelationList.GetCount(hostAddress)
