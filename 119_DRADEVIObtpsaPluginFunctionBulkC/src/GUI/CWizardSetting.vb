@@ -47,21 +47,33 @@ Namespace Global.DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
             End Get
         End Property
 
+        ''' <summary>
+        ''' The entries a list of the source holds (IsEntry: read, changed or added; the source's load
+        ''' marks those it read Modified), not its empty numbers.
+        ''' </summary>
+        Private Shared Function EntryCount(ByVal entries As IEnumerable) As Integer
+            Dim count As Integer = 0
+            For Each entry As Object In entries
+                If entry.IsEntry() Then count += 1
+            Next
+            Return count
+        End Function
+
         Public ReadOnly Property AbbrCount As Integer
             Get
-                Return SourceDeviceV30B.GetAbbrCount()
+                Return EntryCount(SourceDeviceV30B.DeviceDataB02.Address.AbbrCollection)
             End Get
         End Property
 
         Public ReadOnly Property GroupCount As Integer
             Get
-                Return SourceDeviceV30B.GetGroupAbbrCount()
+                Return EntryCount(SourceDeviceV30B.DeviceDataB02.Address.GroupAbbrCollection)
             End Get
         End Property
 
         Public ReadOnly Property ProgramCount As Integer
             Get
-                Return SourceDeviceV30B.GetProgramKeyCount()
+                Return EntryCount(SourceDeviceV30B.DeviceDataB02.Address.ProgramKeyCollection)
             End Get
         End Property
 
