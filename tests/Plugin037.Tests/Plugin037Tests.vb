@@ -208,4 +208,45 @@ Public Class Plugin037Tests
         Assert.Contains("Imported desk", rightKey.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).Select(Function(a) a.Name))
     End Sub
 
+    <Fact>
+    Public Sub ProgramKeyMadeOnThePageThroughItsEditorIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim keyView As Form = ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AddressProgramType, "MfpProgramKeySetting")
+        ' The user clicks the first free key (the stand-in holds keys 1 and 2): its mouse-up turns
+        ' the page's buttons on.
+        Dim keys As ListView = Find(Of ListView)(keyView, "lstProgramKey")
+        Assert.Equal({"Scan to sales", "Scan to share", ""}, keys.Items.Cast(Of ListViewItem).Take(3).Select(Function(i) i.SubItems(2).Text))
+        keys.Items(2).Selected = True
+        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(keys, {New MouseEventArgs(MouseButtons.Left, 1, 4, 4, 0)})
+        ' A free key: its send mode first (e-mail), then its editor, where the user names it and
+        ' types the address.
+        Assert.Equal({"FSelectMode", "FSingleEdit"}, Answering(Sub() Find(Of Button)(keyView, "btnEdit_AcsD").PerformClick(),
+                                                              Sub(dialog)
+                                                                  If dialog.Name = "FSelectMode" Then
+                                                                      Find(Of RadioButton)(dialog, "rdoEmail_Acs").Checked = True
+                                                                  Else
+                                                                      Find(Of GUI.UserComponent.PsaInputText)(dialog, "txtName").Text = "Lab mail"
+                                                                      Find(Of GUI.UserComponent.PsaInputText)(Find(Of GUI.Setting.Address.UserControl.UCtlEmail)(dialog, "ctlEmail"), "txtAddress").Text = "lab@example.com"
+                                                                  End If
+                                                              End Sub))
+        Assert.Equal("Add", keys.Items(2).SubItems(0).Text)
+        ' The SMB key is renamed in its editor, and the e-mail key deleted.
+        keys.SelectedItems.Clear()
+        keys.Items(1).Selected = True
+        Answering(Sub() Find(Of Button)(keyView, "btnEdit_AcsD").PerformClick(), Sub(dialog) Find(Of GUI.UserComponent.PsaInputText)(dialog, "txtName").Text = "Scan to archive")
+        Assert.Equal("Update", keys.Items(1).SubItems(0).Text)
+        keys.SelectedItems.Clear()
+        keys.Items(0).Selected = True
+        Answering(Sub() Find(Of Button)(keyView, "btnDelete_Acs").PerformClick())
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim keysRead As CProgramKeyCollection = Open(NewPlugin()).TargetDevice.DeviceData.Address.ProgramKeyCollection
+        Assert.False(keysRead(0).IsEntry)
+        Assert.Equal("Scan to archive", keysRead(1).Name)
+        Dim key As CProgramKey = keysRead(2)
+        Assert.Equal("Lab mail", key.Name)
+        Assert.Equal("Email", key.SendConfiguration.AddressInfo.SendMode)
+        Assert.Equal("lab@example.com", key.SendConfiguration.AddressInfo.EmailMode.ToInfo)
+    End Sub
+
 End Class

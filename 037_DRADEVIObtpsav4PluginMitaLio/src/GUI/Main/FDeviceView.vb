@@ -221,7 +221,8 @@ Namespace GUI.Main
                      CMitaLioTypes.FunctionTreeNodeType.AuthUserType, _
                      CMitaLioTypes.FunctionTreeNodeType.AddressRootType, _
                      CMitaLioTypes.FunctionTreeNodeType.AddressSpeedDialType, _
-                     CMitaLioTypes.FunctionTreeNodeType.AddressGroupType
+                     CMitaLioTypes.FunctionTreeNodeType.AddressGroupType, _
+                     CMitaLioTypes.FunctionTreeNodeType.AddressProgramType
                     Return True
             End Select
             Return False
@@ -243,6 +244,8 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpAbbrSetting(info, device, m_ParameterInfo)
                 Case CMitaLioTypes.FunctionTreeNodeType.AddressGroupType
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
+                Case CMitaLioTypes.FunctionTreeNodeType.AddressProgramType
+                    Return New MdiChild.AddressSetting.MfpProgramKeySetting(info, device, m_ParameterInfo)
             End Select
             Return Nothing
         End Function

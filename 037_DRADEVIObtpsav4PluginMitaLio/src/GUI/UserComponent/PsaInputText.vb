@@ -10,6 +10,11 @@ Namespace GUI.UserComponent
             [String]
             Popup
             ieMultiLine
+            ' The kinds the program-key editor's destination pages (plug-in 038's) take.
+            Text
+            [Char]
+            FullName
+            IPAddress
         End Enum
 
         Public Sub New()

@@ -33,6 +33,10 @@ Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Define.Objects.Defines.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Define.Objects.Defines.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Define.Objects.Defines.Parameter.CDefineItem
+#ElseIf MITALIOPLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Library
+Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Define.Objects.Defines.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Define.Objects.Defines.Parameter.CDefineItem
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Define.Objects.Defines.Parameter
@@ -58,7 +62,7 @@ Namespace GUI.UserComponent
 
     End Sub
 
-#If Not GARTALIA AndAlso Not IOPPH20PLUGIN AndAlso Not IOPPH10PLUGIN AndAlso Not ICARUSPH10PLUGIN AndAlso Not AMRPH10PLUGIN AndAlso Not IT5PH33PLUGIN AndAlso Not GSMIOPPH10PLUGIN Then
+#If Not GARTALIA AndAlso Not IOPPH20PLUGIN AndAlso Not IOPPH10PLUGIN AndAlso Not ICARUSPH10PLUGIN AndAlso Not AMRPH10PLUGIN AndAlso Not IT5PH33PLUGIN AndAlso Not GSMIOPPH10PLUGIN AndAlso Not MITALIOPLUGIN Then
         '
         ' Display necessary satus
         '

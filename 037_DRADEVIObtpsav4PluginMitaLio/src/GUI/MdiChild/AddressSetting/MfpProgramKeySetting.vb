@@ -287,7 +287,7 @@ Namespace GUI.MdiChild.AddressSetting
 
 						' 単一選択
 						' 編集ボタン状態
-						If Me.SelectedObject(0).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete Then
+						If Me.SelectedObject(0).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted Then
 							' 削除状態のデータ
 							Call SetEnabledEditButton(False)
 
@@ -309,9 +309,9 @@ Namespace GUI.MdiChild.AddressSetting
 							' 無効データが選択状態のとき
 							Call SetEnabledDeleteButton(False)
 							Call SetEnabledCopyButton(False)
-							' An empty key marked Delete cannot take a paste, even when copied
+							' An empty key marked Deleted cannot take a paste, even when copied
 							' keys exist.
-							If Me.SelectedObject(0).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete Then
+							If Me.SelectedObject(0).EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted Then
 								Call SetEnabledPasteButton(False)
 							Else
 								Call SetEnabledPasteButton(IsExistCopyData(eDataEmptyUnder))
@@ -615,31 +615,31 @@ Namespace GUI.MdiChild.AddressSetting
 
 			Dim objOriginalProgramKey As DataObjectV401.Device.Address.CProgramKey = Me.GetOriginalInfo(intIndex)
 
-			' The baseline comes from DeviceDataB02. For an unregistered key (None), the edited
-			' key is reset to defaults, so any entered value counts as a change. An Edit key that
-			' is now Delete also gets defaults but keeps the Edit flag. Every other case returns a
+			' The baseline comes from DeviceDataB02. For an unregistered key (NotRegistered), the edited
+			' key is reset to defaults, so any entered value counts as a change. A Registered key that
+			' is now Deleted also gets defaults but keeps the Registered flag. Every other case returns a
 			' copy of the stored original.
 			Select Case objOriginalProgramKey.EditFlag
-				Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None
+				Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 					' 新規編集状態のデータ
 
 					' 新規編集ではFDeviceB02(保持データ)にも切り替えた時のデフォルト値を設定
 					objNewProgramKey = objEditProgramKey.Copy()
 					Call Utility.CProgramKey.SettingDefault(objNewProgramKey)
-					objNewProgramKey.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None
+					objNewProgramKey.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 					Return objNewProgramKey
 
-				Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit
+				Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
 
 					' FDeviceB02（保持データ）では差がないため、FDeviceから判断
 					Select Case objEditProgramKey.EditFlag
-						Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete
+						Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
 							' 編集->削除状態のデータ
 
 							' 削除ではFDeviceB02(保持データ)にも切り替えた時のデフォルト値を設定
 							objNewProgramKey = objEditProgramKey.Copy()
 							Call Utility.CProgramKey.SettingDefault(objNewProgramKey)
-							objNewProgramKey.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit
+							objNewProgramKey.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
 							Return objNewProgramKey
 
 						Case Else
@@ -717,7 +717,7 @@ Namespace GUI.MdiChild.AddressSetting
 								End If
 							End If
 							' The flag follows the baseline. No change keeps the baseline flag. A
-							' change from Edit gives Normal, and a change from None gives Add. Any
+							' change from Registered gives Modified, and a change from NotRegistered gives Appended. Any
 							' other baseline flag leaves the flag as the dialog returned it.
 							If .EditProgramKey.Equals(objNewProgramKey) Then
 								' 編集中のデータにも変化のないとき
@@ -727,12 +727,12 @@ Namespace GUI.MdiChild.AddressSetting
 								' 編集中のデータに変化のあるとき
 								Select Case eOrgKeyEditFlag
 
-									Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit
-										.EditProgramKey.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Normal
+									Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+										.EditProgramKey.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
 										Exit Select
 
-									Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None
-										.EditProgramKey.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add : Exit Select
+									Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+										.EditProgramKey.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended : Exit Select
 								End Select
 							End If
 							'====================================
@@ -788,7 +788,7 @@ Namespace GUI.MdiChild.AddressSetting
 							' DeviceDataB02（保持データ）の取得
 							intIndexArray(intProgramKey) = intIndex
 							' The baseline is built before the refer fields below are changed.
-							' MultiProgramKey is the live collection object, and the None case
+							' MultiProgramKey is the live collection object, and the NotRegistered case
 							' copies it, so doing this later would put the new refer values into
 							' the baseline and hide the change.
 							objNewProgramKey = Me.CreateOriginalInfo(intIndex, MultiProgramKey)
@@ -813,12 +813,12 @@ Namespace GUI.MdiChild.AddressSetting
 								' 編集中のデータに変化のあるとき
 								Select Case eOrgKeyEditFlag
 
-									Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit
-										MultiProgramKey.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Normal
+									Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+										MultiProgramKey.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
 										Exit Select
 
-									Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None
-										MultiProgramKey.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add : Exit Select
+									Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+										MultiProgramKey.EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended : Exit Select
 								End Select
 
 
@@ -930,18 +930,18 @@ Namespace GUI.MdiChild.AddressSetting
                     objProgramKey = Me.SelectedObject(intCnt)
                     With objProgramKey
                         Select Case .EditFlag
-                            ' Registered keys become Delete. Keys that were only added, or that
-                            ' are in Warning or Error, go back to None because the device never
+                            ' Registered keys become Deleted. Keys that were only added, or that
+                            ' are in OnErrorDuplicate or OnError, go back to NotRegistered because the device never
                             ' held them. Other flags are left as they are.
-                            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Normal, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' 通常、編集->削除
-                                .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete
-                            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add
+                                .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' 新規->未登録
-                                .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None
-                            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Warning, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Error
+                                .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
                                 ' 新規->未登録
-                                .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None
+                                .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             Case Else
                                 ' （通常と同じ状態）
 
@@ -1059,7 +1059,7 @@ Namespace GUI.MdiChild.AddressSetting
                 colAdr.Item(intIndex) = pasteCollection.Item(intCnt).Copy
                 ' 貼り付けデータの設定
                 With colAdr.Item(intIndex)
-                    .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add
+                    .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
                     .KeyNo = strKeyNo
                     .SendConfiguration.AddressInfo.SmimeSetting.AddressNo = strKeyNo 'UsrDefDataObject関連で設定が必要
 

@@ -1,4 +1,4 @@
-#If DENEBRENNEVOPH10PLUGIN Then
+#If DENEBRENNEVOPH10PLUGIN Or MITALIOPLUGIN Then
 Namespace GUI.Common
 #Else
 Namespace GUI.MdiChild.AddressSetting

@@ -85,7 +85,7 @@ Namespace GUI.Setting.Address.UserControl
         ''' <remarks></remarks>
         Public Sub ObjectToGUI( _
          ByVal objAddressInfo As DataObjectV401.Device.Address.Parameter.CAddressInfo, _
-         ByVal objParameterInfo As DRADEVIO.bt.psa.v4.Plugin.MitaLio.GUI.Setting.Address.CParameterInfo, _
+         ByVal objParameterInfo As DRADEVIO.bt.psa.v4.Plugin.MitaLio.GUI.CParameterInfo, _
          ByVal objDeviceInfo As DataObjectV401.CDevice, _
          ByVal enmSendGroupType As SendGroupType, _
          ByVal enmTargetModelType As TargetModelType)
@@ -195,24 +195,19 @@ Namespace GUI.Setting.Address.UserControl
                 '空ではない
 
                 Select Case objAbbr.WhatIsMySendMode()
-                    Case CEnumDefine.SendModeType.NORMALEMAIL, _
-                         CEnumDefine.SendModeType.MAILTOME, _
-                         CEnumDefine.SendModeType.FAX_T38, _
-                         CEnumDefine.SendModeType.FAX_G3, _
-                         CEnumDefine.SendModeType.FACSIMILE, _
-                         CEnumDefine.SendModeType.INTERNET_FAX, _
+                    Case CEnumDefine.SendModeType.Email, _
+                         CEnumDefine.SendModeType.Fax, _
+                         CEnumDefine.SendModeType.Ifax, _
                          CEnumDefine.SendModeType.FTP, _
-                         CEnumDefine.SendModeType.SMB, _
-                         CEnumDefine.SendModeType.ADVANCED_SMB, _
-                         CEnumDefine.SendModeType.ADVANCED_FOLDER
+                         CEnumDefine.SendModeType.SMB
                         '共通表示
 
-                    Case CEnumDefine.SendModeType.IPFAX_T38
+                    Case CEnumDefine.SendModeType.IPAddressFax
                         ' IP fax entries are shown only when the device supports them.
                         If Me.myParameterInfo.IsSupportIPAddressFax(Me.myDeviceInfo) = False Then GoTo NOT_VIEW
 
 
-                    Case CEnumDefine.SendModeType.SIPFAX_T38
+                    Case CEnumDefine.SendModeType.SipFax
                         ' SIP fax entries are shown only when the device supports them.
                         If Me.myParameterInfo.IsSupportSipFax(Me.myDeviceInfo) = False Then GoTo NOT_VIEW
 

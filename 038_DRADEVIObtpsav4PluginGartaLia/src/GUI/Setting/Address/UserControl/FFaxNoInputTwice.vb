@@ -14,6 +14,8 @@ Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
 #ElseIf IT5PH33PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
+#ElseIf MITALIOPLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Library
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
 #End If

@@ -22,6 +22,9 @@ Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
 #ElseIf IT5PH33PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
+#ElseIf MITALIOPLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV401
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV42

@@ -12,6 +12,13 @@ Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.UserComponent
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.Setting
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device
+#ElseIf MITALIOPLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.GUI.UserComponent
+Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.GUI.Setting
+Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Library
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device
 #Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address
 Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter

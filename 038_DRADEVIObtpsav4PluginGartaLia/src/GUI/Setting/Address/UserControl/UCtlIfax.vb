@@ -4,6 +4,8 @@ Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV345
 #ElseIf IOPPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
+#ElseIf MITALIOPLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV401
 #Else
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV42
 #End If

@@ -30,6 +30,10 @@ Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Define.Object
 Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.GUI.UserComponent
 Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Define.Objects.Address.CAbbr
+#ElseIf MITALIOPLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.MitaLio.Define.Objects.Address.CAbbr
 #Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.UserComponent

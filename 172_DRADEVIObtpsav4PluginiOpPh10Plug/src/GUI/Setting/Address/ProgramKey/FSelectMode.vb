@@ -30,6 +30,14 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.GUI.Setting.Address.UserControl
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
+#ElseIf MITALIOPLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address
+Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.GUI.Setting.Address.UserControl
+Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV401
 #Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV40
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.Parameter

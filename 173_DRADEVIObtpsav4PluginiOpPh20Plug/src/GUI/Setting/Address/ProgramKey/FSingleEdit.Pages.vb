@@ -1,7 +1,7 @@
 ' The program-key editor's destination pages: each fills the page area, the key's destination is shown
 ' in the page of its send mode, a failed check is reported and who may refer to the key is shown.
-' Plug-ins 172, 001, 174 and 169 compile this file too (IOPPH10PLUGIN, AMRPH10PLUGIN, IT5PH33PLUGIN,
-' GSMIOPPH10PLUGIN): their device data are V4.0's, V4.1's, V6.7's and V3.4.5's (MfpData).
+' Plug-ins 172, 001, 174, 169 and 037 compile this file too (IOPPH10PLUGIN, AMRPH10PLUGIN, IT5PH33PLUGIN,
+' GSMIOPPH10PLUGIN, MITALIOPLUGIN): their device data are V4.0's, V4.1's, V6.7's, V3.4.5's and V4.0.1's (MfpData).
 #If IOPPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
 #ElseIf AMRPH10PLUGIN Then
@@ -10,6 +10,8 @@ Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV41
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
 #ElseIf GSMIOPPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV345
+#ElseIf MITALIOPLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV401
 #Else
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 #End If

@@ -4,6 +4,8 @@ Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV41
 #ElseIf IT5PH33PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
+#ElseIf MITALIOPLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV401
 #Else
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 #End If

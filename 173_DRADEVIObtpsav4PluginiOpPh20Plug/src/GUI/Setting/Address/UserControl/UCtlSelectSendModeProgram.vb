@@ -6,6 +6,8 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine
 Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine
 #ElseIf GSMIOPPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine
+#ElseIf MITALIOPLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine
 #Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine
 #End If
