@@ -307,6 +307,44 @@ Public Class Plugin172Tests
     End Sub
 
     <Fact>
+    Public Sub TitleEditedOnThePageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim titleView As Form = ShowFunction(view, CiOpPh10PluginTypes.FunctionTreeNodeType.AddressTitleType, "MfpTitleSetting")
+        Dim titles As ListView = Find(Of ListView)(titleView, "lstTitle")
+        Assert.Equal("Scan from the office", titles.Items(0).SubItems(2).Text)
+        titles.SelectedItems.Clear()
+        titles.Items(0).Selected = True
+        Assert.Equal({"FSubjectEdit"}, Answering(Sub() Find(Of Button)(titleView, "btnEdit_AcsD").PerformClick(),
+                                                 Sub(dialog) Find(Of GUI.UserComponent.PsaInputText)(dialog, "txtMailInfo").Text = "Scan from the lab"))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal("Scan from the lab", reopened.TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(0).SubjectTitle)
+    End Sub
+
+    <Fact>
+    Public Sub PrefixAndSuffixEditedOnThePageAreWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim pairView As Form = ShowFunction(view, CiOpPh10PluginTypes.FunctionTreeNodeType.AddressPrefixSuffixType, "MfpPrefixSuffixSetting")
+        Dim pairs As ListView = Find(Of ListView)(pairView, "lstData")
+        ' The user picks the free second pair and gives it a prefix and a suffix.
+        pairs.SelectedItems.Clear()
+        pairs.Items(1).Selected = True
+        Assert.Equal({"FSingleEdit"}, Answering(Sub() Find(Of Button)(pairView, "btnEdit_AcsD").PerformClick(),
+                                                Sub(dialog)
+                                                    Find(Of TextBox)(dialog, "txtPrefix").Text = "9"
+                                                    Find(Of TextBox)(dialog, "txtSuffix").Text = "*"
+                                                End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        With reopened.TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan
+            Assert.Equal({"0", "9"}, .PrefixSettingList.Cast(Of DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.Parameter.CPrefixSetting).Select(Function(p) p.Prefix))
+            Assert.Equal({"#", "*"}, .SuffixSettingList.Cast(Of DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.Permanent.Parameter.CSuffixSetting).Select(Function(p) p.Suffix))
+        End With
+    End Sub
+
+    <Fact>
     Public Sub LocalFileSavedAndOpenedAgainGivesTheSameData()
         Dim plugin As CiOpPh10Plugin = NewPlugin()
         Dim view As FDeviceView = Open(plugin)

@@ -30,8 +30,17 @@ Namespace Utility
 
 #Region "Check Data Format"
 
-
-
+        ''' <summary>
+        ''' Checks the scan settings' titles and texts against their definitions; on failure gives
+        ''' the error's resource key.
+        ''' </summary>
+        Public Shared Function Validator(ByVal objScan As CScan, ByRef strErrorResource As String) As Boolean
+            strErrorResource = ""
+            If Not Define.Validater.Execute(objScan) Then
+                strErrorResource = CValidateError.ToResource(Define.Validater.ErrorStatus, Define.Validater.ErrorFormatPatternValue)
+            End If
+            Return strErrorResource = ""
+        End Function
 
 #End Region ' Check Data Format
 

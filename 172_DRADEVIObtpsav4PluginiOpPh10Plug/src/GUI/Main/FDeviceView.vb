@@ -200,7 +200,9 @@ Namespace GUI.Main
                      CiOpPh10PluginTypes.FunctionTreeNodeType.AddressRootType, _
                      CiOpPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, _
                      CiOpPh10PluginTypes.FunctionTreeNodeType.AddressGroupType, _
-                     CiOpPh10PluginTypes.FunctionTreeNodeType.AddressProgramType
+                     CiOpPh10PluginTypes.FunctionTreeNodeType.AddressProgramType, _
+                     CiOpPh10PluginTypes.FunctionTreeNodeType.AddressTitleType, _
+                     CiOpPh10PluginTypes.FunctionTreeNodeType.AddressPrefixSuffixType
                     Return True
             End Select
             Return False
@@ -224,6 +226,10 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
                 Case CiOpPh10PluginTypes.FunctionTreeNodeType.AddressProgramType
                     Return New MdiChild.AddressSetting.MfpProgramKeySetting(info, device, m_ParameterInfo)
+                Case CiOpPh10PluginTypes.FunctionTreeNodeType.AddressTitleType
+                    Return New MdiChild.AddressSetting.MfpTitleSetting(info, device, m_ParameterInfo)
+                Case CiOpPh10PluginTypes.FunctionTreeNodeType.AddressPrefixSuffixType
+                    Return New MdiChild.AddressSetting.MfpPrefixSuffixSetting(info, device, m_ParameterInfo)
             End Select
             Return Nothing
         End Function

@@ -29,7 +29,7 @@ Public Class MfpPrefixSuffixSetting
     '--------------------------------------------------------------------------------
     Public Sub New(ByVal _DeviceManagementInfo As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo, _
                ByVal _DeviceInfo As DRADEVIO.bt.psa.v4.DataObjectV40.CDevice, _
-               ByVal _ParameterInfo As Plugin.iOpPh10Plugin.Library.CParameterInfo)
+               ByVal _ParameterInfo As Plugin.iOpPh10Plugin.GUI.CParameterInfo)
         ' myInit reads m_ParameterInfo and uses controls, so it runs after the base constructor
         ' and after InitializeComponent.
         MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)
@@ -98,7 +98,7 @@ Public Class MfpPrefixSuffixSetting
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Default Private Property EditFlagData(ByVal intIndex As Integer) As CEnumDefine.EEditFlag
+    Private Property EditFlagData(ByVal intIndex As Integer) As CEnumDefine.EEditFlag
         Get
             Dim prefixEditFlag As EEditFlag
             Dim suffixEditFlag As EEditFlag
@@ -109,12 +109,12 @@ Public Class MfpPrefixSuffixSetting
             suffixEditFlag = Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(intIndex).EditFlag
 
             '変更内容が複数項目ある場合は、GUI表示用編集区分"変更"(3)を返す
-            If prefixEditFlag = EEditFlag.None And suffixEditFlag = EEditFlag.None Then
-                Return EEditFlag.None
-            ElseIf prefixEditFlag = EEditFlag.Change And suffixEditFlag = EEditFlag.None Then
-                Return EEditFlag.Change
-            ElseIf prefixEditFlag = EEditFlag.None And suffixEditFlag = EEditFlag.Change Then
-                Return EEditFlag.Change
+            If prefixEditFlag = EEditFlag.NotRegistered And suffixEditFlag = EEditFlag.NotRegistered Then
+                Return EEditFlag.NotRegistered
+            ElseIf prefixEditFlag = EEditFlag.Registered And suffixEditFlag = EEditFlag.NotRegistered Then
+                Return EEditFlag.Registered
+            ElseIf prefixEditFlag = EEditFlag.NotRegistered And suffixEditFlag = EEditFlag.Registered Then
+                Return EEditFlag.Registered
             Else
                 ' In every case not matched above, the prefix flag stands for the row. For
                 ' example, Delete on both gives Delete, and Add on the prefix gives Add whatever
@@ -139,13 +139,13 @@ Public Class MfpPrefixSuffixSetting
     ''' <remarks></remarks>
     Private ReadOnly Property OriginalEditFlagData(ByVal intIndex As Integer) As CEnumDefine.EEditFlag
         Get
-            ' This reads the snapshot taken when the data was loaded. It folds the pair into None
-            ' or Change only, so callers never see Add or Delete from it.
-            If Me.m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(intIndex).EditFlag = EEditFlag.None And _
-               Me.m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(intIndex).EditFlag = EEditFlag.None Then
-                Return EEditFlag.None
+            ' This reads the snapshot taken when the data was loaded. It folds the pair into
+            ' NotRegistered or Registered only, so callers never see Appended or Deleted from it.
+            If Me.m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(intIndex).EditFlag = EEditFlag.NotRegistered And _
+               Me.m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(intIndex).EditFlag = EEditFlag.NotRegistered Then
+                Return EEditFlag.NotRegistered
             Else
-                Return EEditFlag.Change
+                Return EEditFlag.Registered
             End If
         End Get
     End Property
@@ -247,16 +247,13 @@ Public Class MfpPrefixSuffixSetting
 
         Dim intImageIndex As Integer = IMAGE_INDEX_NO_ENTRY
 
-        ' ValueChange shows the same icon as None. Every flag not listed, such as Change, Add or
-        ' Nothing, shows the registered icon.
+        ' Every flag not listed, such as Registered, Appended or Modified, shows the registered icon.
         Select Case Me.EditFlagData(intIndex)
-            Case EEditFlag.None
+            Case EEditFlag.NotRegistered
                 intImageIndex = IMAGE_INDEX_NO_ENTRY
 
-            Case EEditFlag.Delete
+            Case EEditFlag.Deleted
                 intImageIndex = IMAGE_INDEX_DELETE
-            Case EEditFlag.ValueChange
-                intImageIndex = IMAGE_INDEX_NO_ENTRY
 
             Case Else
                 intImageIndex = IMAGE_INDEX_REGISTED
@@ -392,9 +389,9 @@ Public Class MfpPrefixSuffixSetting
                 ' A row already marked Delete, or with nothing registered, has nothing to clear,
                 ' so Delete stays disabled for it.
                 Select Case Me.EditFlagData(intIndex)
-                    Case EEditFlag.Delete
+                    Case EEditFlag.Deleted
                         SetEnabledDeleteButton(False)
-                    Case EEditFlag.None
+                    Case EEditFlag.NotRegistered
                         SetEnabledDeleteButton(False)
                     Case Else
                         SetEnabledDeleteButton(True)
@@ -507,19 +504,15 @@ Public Class MfpPrefixSuffixSetting
                 ' リストビューのインデックスからアドレスのデータのインデックスを計算
                 intPrefixSuffixListIndex = CType(Me.lstData.SelectedItems(intTargetRow).Tag, Integer)
 
-                ' An entry that exists on the device (Nothing or Change) is marked Delete. An
-                ' entry added in this session goes back to None. ValueChange and Invalid also go
-                ' back to None. A row already Delete or None keeps its flag, but its strings are
+                ' An entry that exists on the device (Modified or Registered) is marked Deleted. An
+                ' entry added in this session goes back to NotRegistered. A row already Deleted or
+                ' NotRegistered keeps its flag, but its strings are
                 ' still cleared below.
                 Select Case Me.EditFlagData(intPrefixSuffixListIndex)
-                    Case EEditFlag.Nothing, EEditFlag.Change
-                        Me.EditFlagData(intPrefixSuffixListIndex) = EEditFlag.Delete
-                    Case EEditFlag.Add
-                        Me.EditFlagData(intPrefixSuffixListIndex) = EEditFlag.None
-
-                    Case EEditFlag.ValueChange, EEditFlag.Invalid
-                        ' 編集フラグは無し
-                        Me.EditFlagData(intPrefixSuffixListIndex) = EEditFlag.None
+                    Case EEditFlag.Modified, EEditFlag.Registered
+                        Me.EditFlagData(intPrefixSuffixListIndex) = EEditFlag.Deleted
+                    Case EEditFlag.Appended
+                        Me.EditFlagData(intPrefixSuffixListIndex) = EEditFlag.NotRegistered
 
                 End Select
 
@@ -574,21 +567,21 @@ Public Class MfpPrefixSuffixSetting
             'ダイアログ表示
             If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 
-                ' The original flag is only None or Change, so the Select below covers every case.
+                ' The original flag is only NotRegistered or Registered, so the Select below covers every case.
                 eOriginalEditFlag = Me.OriginalEditFlagData(intListIndex)
                 ' If the edited pair matches the loaded values again, the edit was undone and the
                 ' loaded flag is restored. Otherwise an entry that was empty becomes Add, and an
-                ' existing one becomes Nothing.
+                ' existing one becomes Modified.
                 If .EditScan.PrefixSettingList(intListIndex).Equals(Me.m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(intListIndex)) And _
                     .EditScan.SuffixSettingList(intListIndex).Equals(Me.m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(intListIndex)) Then
 
                     Me.EditFlagData(intListIndex) = eOriginalEditFlag
                 Else
                     Select Case eOriginalEditFlag
-                        Case EEditFlag.Change
-                            Me.EditFlagData(intListIndex) = EEditFlag.Nothing
-                        Case EEditFlag.None
-                            Me.EditFlagData(intListIndex) = EEditFlag.Add
+                        Case EEditFlag.Registered
+                            Me.EditFlagData(intListIndex) = EEditFlag.Modified
+                        Case EEditFlag.NotRegistered
+                            Me.EditFlagData(intListIndex) = EEditFlag.Appended
                     End Select
                 End If
                 ' Only this index is taken back from the copy. Changes the dialog made to other
@@ -630,11 +623,10 @@ Public Class MfpPrefixSuffixSetting
             t_index = Me.lstData.SelectedItems(t_row).Index
             t_prefixsuffixlist = Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(t_index)
 
-            ' Only these flags count as clearable. Delete, None and Invalid do not.
-            If t_prefixsuffixlist.EditFlag = CEnumDefine.EEditFlag.Nothing Or _
-                t_prefixsuffixlist.EditFlag = CEnumDefine.EEditFlag.ValueChange Or _
-                t_prefixsuffixlist.EditFlag = CEnumDefine.EEditFlag.Change Or _
-                t_prefixsuffixlist.EditFlag = CEnumDefine.EEditFlag.Add Then
+            ' Only these flags count as clearable. Deleted and NotRegistered do not.
+            If t_prefixsuffixlist.EditFlag = CEnumDefine.EEditFlag.Modified Or _
+                t_prefixsuffixlist.EditFlag = CEnumDefine.EEditFlag.Registered Or _
+                t_prefixsuffixlist.EditFlag = CEnumDefine.EEditFlag.Appended Then
                 Return True
             End If
         Next

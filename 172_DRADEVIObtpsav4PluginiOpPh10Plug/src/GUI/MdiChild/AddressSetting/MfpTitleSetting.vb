@@ -78,12 +78,12 @@ Public Class MfpTitleSetting
         Dim ret As Integer = IMAGE_INDEX_NO_ENTRY
 
         With objSubjectSetting
-            ' CANCEL always shows the no-entry image, even when IsEntry is set. Only flags other
-            ' than CANCEL and DELETE fall back to IsEntry.
+            ' NotRegistered always shows the no-entry image, even when IsEntry is set. Only flags other
+            ' than NotRegistered and Deleted fall back to IsEntry.
             Select Case .EditFlag
-                Case CEnumDefine.EEditFlag.EDF_CANCEL
+                Case CEnumDefine.EEditFlag.NotRegistered
                     ret = IMAGE_INDEX_NO_ENTRY
-                Case CEnumDefine.EEditFlag.EDF_DELETE
+                Case CEnumDefine.EEditFlag.Deleted
                     ret = IMAGE_INDEX_DELETE
                 Case Else
                     If .IsEntry() Then
@@ -161,6 +161,15 @@ Public Class MfpTitleSetting
                 End With
             End With
         End With
+    End Sub
+
+    ''' <summary>
+    ''' Shows each row's state (its edit status, number and icon) from the data.
+    ''' </summary>
+    Private Sub setListViewItemStatus()
+        For Each objListViewItem As ListViewItem In lstTitle.Items
+            DispListViewItem(objListViewItem)
+        Next
     End Sub
 
     Private Property GetObject(ByVal intObjectIndex As Integer) As CSubjectSetting
@@ -301,15 +310,13 @@ Public Class MfpTitleSetting
 
             For intCount = 0 To lstTitle.SelectedItems.Count - 1
                 With SelectedObject(intCount)
-                    ' Entries already on the device (NONE, UPDATE) are marked DELETE. Entries
-                    ' added in this session are marked CANCEL. DELETE and CANCEL stay unchanged.
+                    ' Entries already on the device (Registered, Modified) are marked Deleted. Entries
+                    ' added in this session are marked NotRegistered. Deleted and NotRegistered stay unchanged.
                     Select Case .EditFlag
-                        Case CEnumDefine.EEditFlag.EDF_UPDATE, CEnumDefine.EEditFlag.EDF_NONE
-                            .EditFlag = CEnumDefine.EEditFlag.EDF_DELETE
-                        Case CEnumDefine.EEditFlag.EDF_ADD
-                            .EditFlag = CEnumDefine.EEditFlag.EDF_CANCEL
-                        Case CEnumDefine.EEditFlag.EDF_OVERWRITE_ADD, CEnumDefine.EEditFlag.EDF_REFURBISH
-                            .EditFlag = CEnumDefine.EEditFlag.EDF_CANCEL
+                        Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
+                            .EditFlag = CEnumDefine.EEditFlag.Deleted
+                        Case CEnumDefine.EEditFlag.Appended
+                            .EditFlag = CEnumDefine.EEditFlag.NotRegistered
                     End Select
 
                     ' A cleared entry can no longer be the default.
@@ -378,13 +385,13 @@ Public Class MfpTitleSetting
                 If f.EditScan.SubjectSettingList(intIndex).SubjectTitle.Equals(GetOriginalInfo(intIndex).SubjectTitle) Then
                     objSubjectSetting.EditFlag = EditFlag_before
                 Else
-                    ' NONE becomes UPDATE and CANCEL becomes ADD. ADD, UPDATE and the other flags
+                    ' Registered becomes Modified and NotRegistered becomes Appended. The other flags
                     ' stay as they are.
                     Select Case EditFlag_before
-                        Case CEnumDefine.EEditFlag.EDF_NONE
-                            objSubjectSetting.EditFlag = CEnumDefine.EEditFlag.EDF_UPDATE
-                        Case CEnumDefine.EEditFlag.EDF_CANCEL
-                            objSubjectSetting.EditFlag = CEnumDefine.EEditFlag.EDF_ADD
+                        Case CEnumDefine.EEditFlag.Registered
+                            objSubjectSetting.EditFlag = CEnumDefine.EEditFlag.Modified
+                        Case CEnumDefine.EEditFlag.NotRegistered
+                            objSubjectSetting.EditFlag = CEnumDefine.EEditFlag.Appended
                     End Select
                 End If
 

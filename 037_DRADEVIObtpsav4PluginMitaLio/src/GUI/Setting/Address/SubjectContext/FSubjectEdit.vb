@@ -2,6 +2,10 @@
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define.Objects.Defines.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Utility
 Imports DRADEVIO.bt.psa.v4.DataObjectV34
+#ElseIf IOPPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Define.Objects.Defines.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Utility
+Imports DRADEVIO.bt.psa.v4.DataObjectV40
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Define.Objects.Defines.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Utility
