@@ -203,15 +203,26 @@ Public Class Plugin171Tests
     Public Sub AddressBookImportedFromABackupFileWithItsKeyOnly()
         Dim file As String = Backup(Sub(device) device.DeviceDataB02.Address.AbbrCollection(1).Name = "Imported desk")
 
+        ' A wrong key: the file is not read, and the message says so (Mono's message box keeps its text in msgbox_text).
         Dim wrongKey As FDeviceView = Open(NewPlugin())
         ShowFunction(wrongKey, CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
-        Answering(Sub() ClickMenu(wrongKey, "MenuItem_0_3_0"), Sub(dialog) ChooseBackup(dialog, file, "wrong key"))
+        Dim said As New List(Of Object)
+        Answering(Sub() ClickMenu(wrongKey, "MenuItem_0_3_0"),
+                  Sub(dialog)
+                      ChooseBackup(dialog, file, "wrong key")
+                      Dim text As Reflection.FieldInfo = dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                      If text IsNot Nothing Then said.Add(text.GetValue(dialog))
+                  End Sub)
         Assert.DoesNotContain("Imported desk", wrongKey.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).Select(Function(a) a.Name))
+        Assert.Equal(Library.CResource.GetResource("Message_FailedFileUnmatchPassword", "", ""), Assert.Single(said))
 
+        ' Its key: the backup's entries are the window's, to be written, and on the device when it is opened again.
         Dim rightKey As FDeviceView = Open(NewPlugin())
         ShowFunction(rightKey, CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
         Answering(Sub() ClickMenu(rightKey, "MenuItem_0_3_0"), Sub(dialog) ChooseBackup(dialog, file, CryptoKey))
         Assert.Contains("Imported desk", rightKey.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).Select(Function(a) a.Name))
+        Answering(Sub() Find(Of Button)(rightKey, "btnWrite_AcsD").PerformClick())
+        Assert.Equal({"Sales", "Imported desk", "Accounts"}, Registered(Open(NewPlugin()).TargetDevice.DeviceData.Address.AbbrCollection))
     End Sub
 
     ''' <summary>Restarts the stand-in on its data as the caller changes it.</summary>

@@ -375,8 +375,9 @@ Namespace GUI.Main
             Dim devDate As String = clock.Year & "/" & clock.Month & "/" & clock.Day
             If Not import.ExecuteImportAddress(device, Me.TargetDeviceManagementInfo, m_Plugin.HelpFolderPath, devDate, device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Security.IsPkiMode) Then
                 If Not import.UserCancel Then
+                    ' A file its key does not open (or of another device).
                     Dim msg As New CMessageBox(m_Plugin.MessageBoxTitle)
-                    msg.ShowErrorMsg("Message_LoadError_DataConflict", "")
+                    msg.ShowErrorMsg("Message_FailedFileUnmatchPassword", "")
                 End If
                 Return
             End If

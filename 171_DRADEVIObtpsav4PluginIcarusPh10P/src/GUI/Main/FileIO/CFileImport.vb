@@ -300,63 +300,63 @@ Namespace GUI.Main.FileIO
 
         ''' <summary>
         ''' Prepares the imported address data to be written as new data. In DeviceData, entries
-        ''' flagged Deleted are reset to Registered and their contents are kept. In DeviceDataB02,
+        ''' flagged Registered (as loaded) become Modified and their contents are kept. In DeviceDataB02,
         ''' each entry is replaced by a blank object flagged NotRegistered, and the list count is
         ''' kept. For example, 3 Abbr entries in the file leave 3 empty CAbbr objects in
         ''' DeviceDataB02. DeviceDataB01 then copies DeviceDataB02.
         ''' </summary>
         Private Sub setAddressDataEditFlag(ByVal _Device As v4.DataObjectV65.CDevice)
 
-            '全てのEditFlagをDeletedまたはRegisteredにし、新規のデータとして追加する。
+            '全てのEditFlagをRegisteredからModifiedにし、新規のデータとして追加する。
 
             Dim index As Integer
 
             'Abbr
             For index = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1
-                If _Device.DeviceData.Address.AbbrCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted Then
-                    _Device.DeviceData.Address.AbbrCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+                If _Device.DeviceData.Address.AbbrCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.Address.AbbrCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
             'Group
             For index = 0 To _Device.DeviceData.Address.GroupAbbrCollection.Count - 1
-                If _Device.DeviceData.Address.GroupAbbrCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted Then
-                    _Device.DeviceData.Address.GroupAbbrCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+                If _Device.DeviceData.Address.GroupAbbrCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.Address.GroupAbbrCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
             'Program
             For index = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1
-                If _Device.DeviceData.Address.ProgramKeyCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted Then
-                    _Device.DeviceData.Address.ProgramKeyCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+                If _Device.DeviceData.Address.ProgramKeyCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.Address.ProgramKeyCollection(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
             'ProgramPageName
             For index = 0 To _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Count - 1
-                If _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted Then
-                    _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+                If _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
             'ScanSubject
             For index = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
             'ScanContent
             For index = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
             'ScanPrefix
             For index = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
             'ScanSuffix
             For index = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(index).EditFlag = v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
 
