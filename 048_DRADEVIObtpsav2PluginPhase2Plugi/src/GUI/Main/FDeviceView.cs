@@ -35,7 +35,13 @@ namespace DRADEVIO.bt.psa.v2.Plugin.Phase2Plugin.GUI.Main
 
         public string LogFolderPath { get; set; }
         public CDevice TargetDevice { get; set; }
-        public CDeviceManagementInfo TargetDeviceManagementInfo { get; set; }
+        private CDeviceManagementInfo m_TargetDeviceManagementInfo;
+        /// <summary>The device's management info; the plug-in takes each one the window gets, as the program keeps it.</summary>
+        public CDeviceManagementInfo TargetDeviceManagementInfo
+        {
+            get { return m_TargetDeviceManagementInfo; }
+            set { m_TargetDeviceManagementInfo = value; m_Plugin.TargetDeviceManagementInfo = value; }
+        }
 
         public FDeviceView(AbstractDevicePlugin plugin)
         {

@@ -23,7 +23,17 @@ Namespace GUI.Main
 
         Public Property LogFolderPath() As String
         Public Property TargetDevice() As DataObjectV322.CDevice
+        Private m_TargetDeviceManagementInfo As CDeviceManagementInfo
+        ''' <summary>The device's management info; the plug-in takes each one the window gets, as the program keeps it.</summary>
         Public Property TargetDeviceManagementInfo() As CDeviceManagementInfo
+            Get
+                Return m_TargetDeviceManagementInfo
+            End Get
+            Set(ByVal value As CDeviceManagementInfo)
+                m_TargetDeviceManagementInfo = value
+                m_Plugin.TargetDeviceManagementInfo = value
+            End Set
+        End Property
 
         Public Sub New(ByVal _Plugin As CGsLpMPh10Plugin)
             m_Plugin = _Plugin

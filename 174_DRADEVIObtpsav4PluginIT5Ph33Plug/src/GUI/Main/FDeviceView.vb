@@ -65,7 +65,17 @@ Namespace GUI.Main
         ''' <summary>Read by CMenu for FeliCa cards; no window here sets it.</summary>
         Public ReadOnly Property IsTypeAPluginMode() As Boolean = False
         Public Property TargetDevice() As DataObjectV67.CDevice
+        Private m_TargetDeviceManagementInfo As CDeviceManagementInfo
+        ''' <summary>The device's management info; the plug-in takes each one the window gets, as the program keeps it.</summary>
         Public Property TargetDeviceManagementInfo() As CDeviceManagementInfo
+            Get
+                Return m_TargetDeviceManagementInfo
+            End Get
+            Set(ByVal value As CDeviceManagementInfo)
+                m_TargetDeviceManagementInfo = value
+                m_Plugin.TargetDeviceManagementInfo = value
+            End Set
+        End Property
 #End Region
 
         Public Sub New(ByVal _IT5Ph33Plugin As CIT5Ph33Plugin)
