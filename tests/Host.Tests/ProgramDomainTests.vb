@@ -14,6 +14,7 @@ Imports DRADEVIO.bt.psda.Core.DeviceManager.plugin.loader.proxyclass
 Public Class ProgramDomainTests
 
     Private Const PLUGIN_173 As String = "DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.CiOpPh20Plugin"
+    Private Const PLUGIN_038 As String = "DRADEVIO.bt.psa.v4.Plugin.GartaLia.CGartaLia"
 
     ''' <summary>
     ''' Runs the program's side in a new program domain, with a user data folder of its own and a stand-in device
@@ -71,9 +72,28 @@ Public Class ProgramDomainTests
         Dim dataFile As String = Path.Combine(Path.GetTempPath(), "HostTests" & Guid.NewGuid().ToString("N") & ".xml")
         data.Save(dataFile)
         Try
-            Dim result As String() = InProgram(dataFile, Function(program, address, folder) program.RestoreLeftHalfway(PLUGIN_173, address, "12345678", folder))
+            Dim result As String() = InProgram(dataFile, Function(program, address, folder) program.RestoreLeftHalfway(PLUGIN_173, "AuthAccountType", address, "12345678", folder))
             ' The restore stopped at the third track: the list keeps the restore and its saved file; the next open
             ' wrote the saved tracks back (the device held the renamed one) and the list no longer asks for it.
+            Assert.StartsWith("True ", result(0))
+            Assert.Equal("Office,Lab", result(1))
+            Assert.Equal("False ", result(2))
+        Finally
+            File.Delete(dataFile)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SuperRestoreOfPlugin038WritesTheSavedTracksBackThroughSdkLibV42()
+        ' Users on account tracks, on a device that takes two tracks at most.
+        Dim data As New Xml.XmlDocument
+        data.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device42.xml"))
+        data.SelectSingleNode("//AuthSetting/TrackMode/TrackType").InnerText = "OnWithUserAuthentication"
+        CType(data.SelectSingleNode("/Device/Items/TrackSetting"), Xml.XmlElement).SetAttribute("Max", "2")
+        Dim dataFile As String = Path.Combine(Path.GetTempPath(), "HostTests" & Guid.NewGuid().ToString("N") & ".xml")
+        data.Save(dataFile)
+        Try
+            Dim result As String() = InProgram(dataFile, Function(program, address, folder) program.RestoreLeftHalfway(PLUGIN_038, "AuthUserType", address, "12345678", folder))
             Assert.StartsWith("True ", result(0))
             Assert.Equal("Office,Lab", result(1))
             Assert.Equal("False ", result(2))
@@ -129,17 +149,17 @@ Public Class CProgramDomain
     End Function
 
     ''' <summary>
-    ''' Opens the device through the host, renames its first account track in the window, adds one and restores the
-    ''' auth settings (File > Restore auth settings), which the stand-in stops at the third track; then, the program
-    ''' started again, opens it again. Returns the list's super restore (Enable and file) after each open, and between
+    ''' Opens the device through the host, renames its first account track in the window (the page of that node type
+    ''' shown), adds one and restores the auth settings (File > Restore auth settings), which the stand-in stops at the
+    ''' third track; then, the program started again, opens it again. Returns the list's super restore (Enable and file) after each open, and between
     ''' them the tracks that the window of the second open shows.
     ''' </summary>
-    Public Function RestoreLeftHalfway(ByVal pluginName As String, ByVal hostAddress As String, ByVal password As String, ByVal dataFolder As String) As String()
+    Public Function RestoreLeftHalfway(ByVal pluginName As String, ByVal nodeType As String, ByVal hostAddress As String, ByVal password As String, ByVal dataFolder As String) As String()
         Using host As FDeviceManager = NewHost(dataFolder)
             Dim device As Bean = AddDevice(host, pluginName, hostAddress)
             Answering(Sub() host.OpenDevice(device, password), password, False,
                       Sub(view)
-                          SelectNode(view, "AuthAccountType")
+                          SelectNode(view, nodeType)
                           Dim tracks As Object = CObj(view).TargetDevice.DeviceData.Authentication.TrackCollection
                           tracks.Item(0).TrackSetting.TrackName = "Desk"
                           Dim added As Object = tracks.Item(1).Copy()
@@ -213,10 +233,10 @@ Public Class CProgramDomain
                                                                   End Sub))
                                    ElseIf top.AcceptButton IsNot Nothing Then
                                        asked.Add(top.GetType().Name)
-                                       For Each box As Control In top.Controls.Find("txtPassword", True).Concat(top.Controls.Find("txtPasswordConfirm", True))
+                                       For Each box As Control In Flatten(top.Controls).Where(Function(c) c.Name.StartsWith("txtPassword"))
                                            box.Text = password
                                        Next
-                                       For Each box As CheckBox In top.Controls.Find("chkSave", True).OfType(Of CheckBox)()
+                                       For Each box As CheckBox In Flatten(top.Controls).Where(Function(c) c.Name.StartsWith("chkSave")).OfType(Of CheckBox)()
                                            box.Checked = save
                                        Next
                                        top.BeginInvoke(New Action(Sub()
@@ -244,5 +264,9 @@ Public Class CProgramDomain
 
     Private Shared Function Flatten(ByVal nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
         Return nodes.Cast(Of TreeNode).SelectMany(Function(node) {node}.Concat(Flatten(node.Nodes)))
+    End Function
+
+    Private Shared Function Flatten(ByVal controls As Control.ControlCollection) As IEnumerable(Of Control)
+        Return controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(Flatten(c.Controls)))
     End Function
 End Class

@@ -358,4 +358,18 @@ Public Class Plugin172Tests
                      opened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName))
     End Sub
 
+    <Fact>
+    Public Sub PendingSuperRestoreIsDroppedAndTheDeviceOpens()
+        ' SdkLibV40 holds no super restore sequence: a restore its auth restore left pending cannot run.
+        Dim view As FDeviceView = Open(NewPlugin())
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, view.TargetDeviceManagementInfo, Path.Combine(m_Folder, "restore.bin"), CryptoKey))
+        Dim pending As CiOpPh10Plugin = NewPlugin()
+        pending.TargetDeviceManagementInfo.LoadConfigList.ItemByFunction(PluginDefine.CEnumDefine.EFunction.AllDeviceSetting).DoLoad = True
+        pending.TargetDeviceManagementInfo.SuperRestoreInfo.Enable = True
+        pending.TargetDeviceManagementInfo.SuperRestoreInfo.FileName = "restore.bin"
+
+        Open(pending)
+        Assert.False(pending.TargetDeviceManagementInfo.SuperRestoreInfo.Enable)
+    End Sub
+
 End Class

@@ -1,4 +1,5 @@
-' Plug-ins 176 and 171 compile this file too, with IT5PH42PLUGIN or ICARUSPH10PLUGIN defined: their loads name it under GUI.Main.SuperRestore.
+' Plug-ins 176, 171, 038, 174, 035, 170 and 001 compile this file too (IT5PH42PLUGIN, ICARUSPH10PLUGIN, GARTALIA, IT5PH33PLUGIN,
+' DENEBRENNEVOPH10PLUGIN, PELMEDOR, AMRPH10PLUGIN defined): their loads name it under GUI.Main.SuperRestore.
 ' 172, 037 and 169 compile it as well; the SdkLibs of 172 and 037 hold no super restore sequence, and 169's load uses its own control.
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 #If IT5PH42PLUGIN Then
@@ -7,12 +8,24 @@ Imports SdkLib = DRADEVIO.bt.psa.v4.SdkLibV613
 Imports SdkLib = DRADEVIO.bt.psa.v4.SdkLibV65
 #ElseIf IOPPH20PLUGIN Then
 Imports SdkLib = DRADEVIO.bt.psa.v4.SdkLibV34
+#ElseIf GARTALIA Then
+Imports SdkLib = DRADEVIO.bt.psa.v4.SdkLibV42
+#ElseIf IT5PH33PLUGIN Then
+Imports SdkLib = DRADEVIO.bt.psa.v4.SdkLibV67
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
+Imports SdkLib = DRADEVIO.bt.psa.v4.SdkLibV71
+#ElseIf PELMEDOR Then
+Imports SdkLib = DRADEVIO.bt.psa.v4.SdkLibV62
+#ElseIf AMRPH10PLUGIN Then
+Imports SdkLib = DRADEVIO.bt.psa.v4.SdkLibV41
+#Else
+#Const NOSEQUENCE = True
 #End If
 
-#If IT5PH42PLUGIN OrElse ICARUSPH10PLUGIN Then
-Namespace GUI.Main.SuperRestore
-#Else
+#If IOPPH20PLUGIN OrElse NOSEQUENCE Then
 Namespace MainControl.SuperRestore
+#Else
+Namespace GUI.Main.SuperRestore
 #End If
     ''' <summary>
     ''' The step before the first load of a device whose management info asks for a super restore
@@ -36,8 +49,14 @@ Namespace MainControl.SuperRestore
 
         Public Property DeviceManagementInfo() As CDeviceManagementInfo
 
-        ''' <summary>True when the saved file named in SuperRestoreInfo can be read with the key.</summary>
+        ''' <summary>
+        ''' True when the saved file named in SuperRestoreInfo can be read with the key. Never where the
+        ''' SdkLib holds no sequence to write it back: the load then drops the restore and opens the device.
+        ''' </summary>
         Public Function Init(ByVal strDataFolderPath As String, ByVal strCryptoKey As String) As Boolean
+#If NOSEQUENCE Then
+            Return False
+#End If
             Dim strFile As String = Me.DeviceManagementInfo.SuperRestoreInfo.FileName
             If String.IsNullOrEmpty(strFile) Then
                 Return False
@@ -60,11 +79,9 @@ Namespace MainControl.SuperRestore
         ''' <summary>
         ''' Writes the saved data back (the sequence shown in the SdkLib's progress dialog). After a
         ''' restore that ended well the management info no longer asks for one; False when it did not.
-        ''' Without a sequence it goes on to the restore: SuperRestoreInfo stays enabled, so the caller
-        ''' opens no window.
         ''' </summary>
         Public Function Execute() As Boolean
-#If IT5PH42PLUGIN OrElse ICARUSPH10PLUGIN OrElse IOPPH20PLUGIN Then
+#If Not NOSEQUENCE Then
             Dim sequence As New SdkLib.ComSequence.CSuperRestoreSequence(myLogFolderPath, "SuperRestore.log", myDataFolderPath)
             sequence.Device = CLocalFileConctol.GetDeviceData(myFileName, myCryptoKey)
             sequence.DeviceManagementInfo = Me.DeviceManagementInfo
