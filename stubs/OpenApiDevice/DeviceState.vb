@@ -11,7 +11,8 @@
 '     a Set adds or replaces entries by key (found by its name, in any namespace) and answers their
 '     keys (with CreateCondition/Auto it
 '     numbers them itself), a Get returns them filtered by its *ListCondition and
-'     paged by OffsetRange Start (1-based) and Length (a condition field "All" selects every kind),
+'     paged by OffsetRange Start (1-based) and Length (a condition field "All" selects every kind;
+'     an ObtainCondition of Type SpecifiedNo selects the entry whose key is its SpecifiedNo),
 '     a Delete removes one by key or all (AllItem), a Clear sets the Count elements of one or all
 '     to 0; a message whose family has no element of its own uses the family whose List it names;
 '     with a Wrap attribute a Get returns them inside that element (OpenAPI 1.0's AbbrList).
@@ -205,6 +206,11 @@ Public Class DeviceState
             If condition IsNot Nothing AndAlso condition.SelectSingleNode("ObtainCondition/OffsetRange") IsNot Nothing Then
                 start = Integer.Parse(TextOf(condition, "ObtainCondition/OffsetRange/Start"))
                 length = Integer.Parse(TextOf(condition, "ObtainCondition/OffsetRange/Length"))
+            End If
+            If condition IsNot Nothing AndAlso TextOf(condition, "ObtainCondition/Type") = "SpecifiedNo" Then
+                ' A request for one numbered entry gets that entry alone.
+                entries = entries.FindAll(Function(e) TextOf(e, group.GetAttribute("Key")) = TextOf(condition, "ObtainCondition/SpecifiedNo"))
+                length = entries.Count
             End If
             Dim list As XmlNode = Nothing
             If group.HasAttribute("Wrap") Then

@@ -92,6 +92,9 @@ Public Class Plugin172Tests
 
         Dim abbrView As Form = ShowFunction(view, CiOpPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
         Assert.Equal({"Sales", "Support", "Accounts"}, Find(Of ListView)(abbrView, "lstDial").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text).Where(Function(t) t <> ""))
+        ' The users page counts the users against the device's limit for them (users with tracks: the users it assigns).
+        Dim userView As Form = ShowFunction(view, CiOpPh10PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Assert.StartsWith("2 / 500", Find(Of Label)(userView, "lblUserItemCount").Text)
     End Sub
 
     <Fact>

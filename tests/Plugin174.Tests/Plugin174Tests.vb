@@ -371,6 +371,8 @@ Public Class Plugin174Tests
 
         Dim reopened As FDeviceView = Open(NewPlugin())
         Assert.Equal(CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, reopened.TargetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
+        ' The mode with users and tracks came with the wizard's count of users on the device.
+        Assert.Equal("1", reopened.TargetDevice.DeviceDataB02.Authentication.AuthSetting.AuthMode.AssignedAuthUser)
     End Sub
 
     <Fact>

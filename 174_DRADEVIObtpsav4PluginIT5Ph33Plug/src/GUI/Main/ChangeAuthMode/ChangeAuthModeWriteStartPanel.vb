@@ -146,7 +146,8 @@ Public Class ChangeAuthModeWriteStartPanel
     End Function
     ''' <summary>
     ''' Sets the new mode in the data to write (DeviceData): the auth and track types by which
-    ''' V6.7's CAuthSetting reads that mode back, and the box option the mode page chose.
+    ''' V6.7's CAuthSetting reads that mode back, its count of users, and the box option the mode
+    ''' page chose.
     ''' </summary>
     Private Sub SetDeDeviceData()
         Dim strAuthType As String = "None"
@@ -178,6 +179,9 @@ Public Class ChangeAuthModeWriteStartPanel
         With m_WizardSetting.Device.DeviceData.Authentication.AuthSetting
             .AuthMode.AuthType = strAuthType
             .TrackMode.TrackType = strTrackType
+            ' A mode with users and tracks takes the wizard's count of users on the device, as 170's,
+            ' 176's and 035's pages set it.
+            If strAuthType <> "None" AndAlso strTrackType <> "None" Then .AuthMode.AssignedAuthUser = m_WizardSetting.AssignedAuthUser.ToString
             .BoxOperation = m_WizardSetting.BoxDeleteOption
         End With
         txtBoxDeleteOption.Visible = m_WizardSetting.CanSetBoxDeleteOption
