@@ -6,7 +6,9 @@
 ' AppReqClear<F>; a Get of a list's Wrap name, AppReqGetUserBoxList, reads that list):
 '   - a setting family holds <Item Name="<RequestItem>"> elements: a Set stores its payload under
 '     the RequestItem it names ("" without one), in the kept setting's own shape, keeping the fields
-'     of the kept setting it leaves out; a Get returns what is stored for each RequestItem;
+'     of the kept setting it leaves out (a Set of one entry's fields, its key among them, changes
+'     that entry of the setting's list that has Key and List attributes); a Get returns what is
+'     stored for each RequestItem;
 '   - a list family (attributes List = the entry's element, Key = its key element) holds entries:
 '     a Set adds or replaces entries by key (found by its name, in any namespace) and answers their
 '     keys (with CreateCondition/Auto it
@@ -304,6 +306,16 @@ Public Class DeviceState
             stored.SetAttribute("Name", itemName)
             group.AppendChild(stored)
         End If
+        For Each list As XmlElement In stored.SelectNodes("*[@Key and @List]")
+            ' A Set that sends one entry's own fields (AppReqSetProgramPageName: Index, Name) changes
+            ' the entry of that key in the setting's keyed list.
+            If payload.Exists(Function(f) f.LocalName = list.GetAttribute("Key")) Then
+                Dim entry As XmlElement = m_Data.CreateElement(list.GetAttribute("List"))
+                Import(payload).ForEach(Sub(f) entry.AppendChild(f))
+                SetFields(list, New List(Of XmlElement) From {entry}, 1)
+                Return New DeviceReply
+            End If
+        Next
         SetFields(stored, Import(payload))
         Return New DeviceReply
     End Function

@@ -22,6 +22,11 @@ Namespace Utility
             Return objSetting.IsError()
         End Function
 
+        ''' <summary>The list's columns again, as the page shows them (the list is cleared, rows too).</summary>
+        Public Shared Sub ResetListColumns(ByVal objListColumnCollection As CListView.CListColumnCollection, ByVal lstView As ListView)
+            CSubjectContent.ResetListColumns(objListColumnCollection, lstView)
+        End Sub
+
         Public Shared Function CreateListColumns() As CListView.CListColumnCollection
             Dim objListColumnCollection As New CListView.CListColumnCollection
             With objListColumnCollection

@@ -199,7 +199,7 @@ Namespace GUI.Main
                     tvwFunction.Nodes.Add(node)
                     parent = node
                 ElseIf parent IsNot Nothing Then
-                    parent.Nodes.Add(node)
+                    FamilyRoot(nodeType, parent).Nodes.Add(node)
                 End If
             Next
             ' Roots and admin groups without a child that has a window are dropped, but for the admin
@@ -215,11 +215,29 @@ Namespace GUI.Main
             If tvwFunction.Nodes.Count > 0 Then tvwFunction.SelectedNode = tvwFunction.Nodes(0)
         End Sub
 
+        ''' <summary>
+        ''' The root a function's node stands under: its family's (address book, auth, device
+        ''' information) on its network (the VLAN roots end in VLAN), where the array lists the node
+        ''' after another family's root (the page names, ...); else the root before it.
+        ''' </summary>
+        Private Function FamilyRoot(ByVal nodeType As NodeType, ByVal parent As TreeNode) As TreeNode
+            Dim name As String = nodeType.ToString()
+            For Each family As String In {"Address", "Auth", "DeviceInfo"}
+                If name.StartsWith(family.Replace("Info", "")) Then
+                    Dim rootName As String = family & "RootType" & If(name.EndsWith("VLAN"), "VLAN", "")
+                    Dim index As Integer = Array.FindIndex(m_ParameterInfo.FunctionValueArray, Function(t) t.ToString() = rootName)
+                    If index >= 0 AndAlso m_ParameterInfo.FunctionNodeArray(index) IsNot Nothing Then Return m_ParameterInfo.FunctionNodeArray(index)
+                End If
+            Next
+            Return parent
+        End Function
+
         Private Shared Function HasView(ByVal nodeType As NodeType) As Boolean
             Select Case nodeType
                 Case NodeType.DeviceSystemType, NodeType.DeviceCounterType, _
                      NodeType.AuthAccountType, NodeType.AuthUserType, _
                      NodeType.AddressRootType, NodeType.AddressSpeedDialType, NodeType.AddressGroupType, NodeType.AddressProgramType, _
+                     NodeType.AddressTitleType, NodeType.AddressTextType, NodeType.AddressPrefixSuffixType, NodeType.AddressPageName, _
                      NodeType.AdminWeeklySettingType
                     Return True
             End Select
@@ -246,6 +264,14 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
                 Case NodeType.AddressProgramType
                     Return New MdiChild.AddressSetting.MfpProgramKeySetting(info, device, m_ParameterInfo)
+                Case NodeType.AddressTitleType
+                    Return New MdiChild.AddressSetting.MfpTitleSetting(info, device, m_ParameterInfo)
+                Case NodeType.AddressTextType
+                    Return New MdiChild.AddressSetting.MfpTextSetting(info, device, m_ParameterInfo)
+                Case NodeType.AddressPrefixSuffixType
+                    Return New MdiChild.AddressSetting.MfpPrefixSuffixSetting(info, device, m_ParameterInfo)
+                Case NodeType.AddressPageName
+                    Return New MdiChild.AddressSetting.MfpPageNameSetting(info, device, m_ParameterInfo)
                 Case NodeType.AdminWeeklySettingType
                     Return New MdiChild.AdminSetting.PowerManage.MfpWeeklyTimerSetting(info, device, m_ParameterInfo)
             End Select

@@ -142,11 +142,11 @@ Public Class MfpPageNameSetting
         Dim intIndex As Integer = IMAGE_INDEX_NO_ENTRY
         With objPageNameSetting
             Select Case .EditFlag
-                Case CType(2, Common.CEnumDefine.EEditFlag)
+                Case CType(2, Device.Common.CEnumDefine.EEditFlag)
                     Return IMAGE_INDEX_DELETE
                 ' This case is left empty on purpose. Flag 4 falls through to the no-entry icon
                 ' even when IsEntry is True.
-                Case CType(4, Common.CEnumDefine.EEditFlag)
+                Case CType(4, Device.Common.CEnumDefine.EEditFlag)
                 Case Else
                     ' Flags other than 2 and 4 show the registered icon only for entries.
                     ' Everything else gets the no-entry icon.
@@ -443,14 +443,14 @@ Public Class MfpPageNameSetting
                     Select Case .EditFlag
                         ' Flags 0 and 3 become 2, and flags 1, 5 and 6 become 4. Any other flag is
                         ' kept, but the values are still reset below.
-                        Case CType(0, Common.CEnumDefine.EEditFlag), CType(3, Common.CEnumDefine.EEditFlag)
-                            .EditFlag = CType(2, Common.CEnumDefine.EEditFlag)
+                        Case CType(0, Device.Common.CEnumDefine.EEditFlag), CType(3, Device.Common.CEnumDefine.EEditFlag)
+                            .EditFlag = CType(2, Device.Common.CEnumDefine.EEditFlag)
 
-                        Case CType(1, Common.CEnumDefine.EEditFlag)
-                            .EditFlag = CType(4, Common.CEnumDefine.EEditFlag)
+                        Case CType(1, Device.Common.CEnumDefine.EEditFlag)
+                            .EditFlag = CType(4, Device.Common.CEnumDefine.EEditFlag)
 
-                        Case CType(5, Common.CEnumDefine.EEditFlag), CType(6, Common.CEnumDefine.EEditFlag)
-                            .EditFlag = CType(4, Common.CEnumDefine.EEditFlag)
+                        Case CType(5, Device.Common.CEnumDefine.EEditFlag), CType(6, Device.Common.CEnumDefine.EEditFlag)
+                            .EditFlag = CType(4, Device.Common.CEnumDefine.EEditFlag)
                     End Select
                     '値を初期化してみる
                     .SetDefault(False)
@@ -490,7 +490,7 @@ Public Class MfpPageNameSetting
         editDlg.OriginalPageName = m_DeviceInfo.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList.Copy
 
         If editDlg.ShowDialog() = DialogResult.OK Then
-            Dim Ret As Common.CEnumDefine.EEditFlag
+            Dim Ret As Device.Common.CEnumDefine.EEditFlag
             Dim edtData As CProgramPageName = GetObject(intEditIndex)
             ' The flag comes from the DeviceDataB02 entry, not from the current row.
             Ret = GetOriginalInfo(intEditIndex).EditFlag
@@ -503,10 +503,10 @@ Public Class MfpPageNameSetting
                 ' Otherwise flag 3 becomes 0 and flag 4 becomes 1. For other flags, the row keeps
                 ' its current flag.
                 Select Case Ret
-                    Case CType(3, Common.CEnumDefine.EEditFlag)
-                        edtData.EditFlag = CType(0, Common.CEnumDefine.EEditFlag)
-                    Case CType(4, Common.CEnumDefine.EEditFlag)
-                        edtData.EditFlag = CType(1, Common.CEnumDefine.EEditFlag)
+                    Case CType(3, Device.Common.CEnumDefine.EEditFlag)
+                        edtData.EditFlag = CType(0, Device.Common.CEnumDefine.EEditFlag)
+                    Case CType(4, Device.Common.CEnumDefine.EEditFlag)
+                        edtData.EditFlag = CType(1, Device.Common.CEnumDefine.EEditFlag)
                 End Select
             End If
             edtData.Name = editDlg.EditPageName.Item(intEditIndex).Name

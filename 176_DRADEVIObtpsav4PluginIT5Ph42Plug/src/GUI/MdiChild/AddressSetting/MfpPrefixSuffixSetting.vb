@@ -94,21 +94,21 @@ Public Class MfpPrefixSuffixSetting
     Default Friend Property EditFlagData(ByVal intIndex As Integer) As EEditFlag
         Get
             ' Combines the flags of the prefix and suffix halves of one slot. If one half is
-            ' Newflag and the other NowUseflag, the slot counts as in use. In every other case the
+            ' NotRegistered and the other Registered, the slot counts as in use. In every other case the
             ' prefix flag decides. The setter writes the same flag to both halves, so after any
             ' set both halves agree.
             Dim PrefixEditFlag As EEditFlag = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(intIndex).EditFlag
             Dim SuffixEditFlag As EEditFlag = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(intIndex).EditFlag
-            'Prefix = Newflag And Suffix = Newflagの場合はそのまま
-            'Prefix = NowUseflag And Suffix = Newflagの場合はNowUseflagにする (データがある状態)
-            'Prefix = Newflag And Suffix = NowUseflagの場合はNowUseflagにする (データがある状態)
+            'Prefix = NotRegistered And Suffix = Newflagの場合はそのまま
+            'Prefix = Registered And Suffix = Newflagの場合はNowUseflagにする (データがある状態)
+            'Prefix = NotRegistered And Suffix = NowUseflagの場合はNowUseflagにする (データがある状態)
             'その他の場合はPrefixの状態を返す (PrefixとSuffixの編集状態が違う場合はあり得ない為) 
-            If PrefixEditFlag = EEditFlag.Newflag And SuffixEditFlag = EEditFlag.Newflag Then
-                Return EEditFlag.Newflag
-            ElseIf PrefixEditFlag = EEditFlag.NowUseflag And SuffixEditFlag = EEditFlag.Newflag Then
-                Return EEditFlag.NowUseflag
-            ElseIf PrefixEditFlag = EEditFlag.Newflag And SuffixEditFlag = EEditFlag.NowUseflag Then
-                Return EEditFlag.NowUseflag
+            If PrefixEditFlag = EEditFlag.NotRegistered And SuffixEditFlag = EEditFlag.NotRegistered Then
+                Return EEditFlag.NotRegistered
+            ElseIf PrefixEditFlag = EEditFlag.Registered And SuffixEditFlag = EEditFlag.NotRegistered Then
+                Return EEditFlag.Registered
+            ElseIf PrefixEditFlag = EEditFlag.NotRegistered And SuffixEditFlag = EEditFlag.Registered Then
+                Return EEditFlag.Registered
             Else
                 Return PrefixEditFlag
             End If
@@ -126,14 +126,14 @@ Public Class MfpPrefixSuffixSetting
     Private ReadOnly Property OriginalEditFlagData(ByVal intIndex As Integer) As EEditFlag
         Get
             ' Reads DeviceDataB02, the data as first read from the device, not the edited
-            ' DeviceData. It reduces the slot to two states: Newflag only when both halves were
-            ' Newflag, otherwise NowUseflag. So callers can rely on getting one of those two
+            ' DeviceData. It reduces the slot to two states: NotRegistered only when both halves were
+            ' NotRegistered, otherwise Registered. So callers can rely on getting one of those two
             ' values.
             Dim Scan As CScan = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan
-            If Scan.PrefixSettingList(intIndex).EditFlag = EEditFlag.Newflag And Scan.SuffixSettingList(intIndex).EditFlag = EEditFlag.Newflag Then
-                Return EEditFlag.Newflag
+            If Scan.PrefixSettingList(intIndex).EditFlag = EEditFlag.NotRegistered And Scan.SuffixSettingList(intIndex).EditFlag = EEditFlag.NotRegistered Then
+                Return EEditFlag.NotRegistered
             Else
-                Return EEditFlag.NowUseflag
+                Return EEditFlag.Registered
             End If
         End Get
     End Property
@@ -225,7 +225,7 @@ Public Class MfpPrefixSuffixSetting
                 ' from the device data. The star shows only on slots that are in use, added or
                 ' modified.
                 If Me.ConvertPrefSufSettNoToInt = intIndex Then
-                    If EditFlagData(intIndex).Equals(EEditFlag.NowUseflag) Or EditFlagData(intIndex).Equals(EEditFlag.Addflag) Or EditFlagData(intIndex).Equals(EEditFlag.Modifiedflag) Then
+                    If EditFlagData(intIndex).Equals(EEditFlag.Registered) Or EditFlagData(intIndex).Equals(EEditFlag.Appended) Or EditFlagData(intIndex).Equals(EEditFlag.Modified) Then
                         Return intPage & "*"
                     End If
                 End If
@@ -244,15 +244,15 @@ Public Class MfpPrefixSuffixSetting
     ''' <returns></returns>
     ''' <remarks></remarks>
     Private Function GetImageIndex(ByVal intIndex As Integer) As Integer
-        ' DeleteFlag shows the delete icon. Newflag and ResistMissflag show the no-entry icon.
+        ' Deleted shows the delete icon. NotRegistered and OnError show the no-entry icon.
         ' Every other flag shows the registered icon.
         Dim ret As Integer = IMAGE_INDEX_NO_ENTRY
         Select Case EditFlagData(intIndex)
-            Case EEditFlag.Newflag
+            Case EEditFlag.NotRegistered
                 ret = IMAGE_INDEX_NO_ENTRY
-            Case EEditFlag.DeleteFlag
+            Case EEditFlag.Deleted
                 ret = IMAGE_INDEX_DELETE
-            Case EEditFlag.ResistMissflag
+            Case EEditFlag.OnError
                 ret = IMAGE_INDEX_NO_ENTRY
             Case Else
                 ret = IMAGE_INDEX_REGISTED
@@ -389,7 +389,7 @@ Public Class MfpPrefixSuffixSetting
                 Select Case Me.EditFlagData(intIndex)
                     ' A deleted or empty slot can only be edited. It cannot be deleted again or
                     ' made the default.
-                    Case EEditFlag.DeleteFlag, EEditFlag.Newflag
+                    Case EEditFlag.Deleted, EEditFlag.NotRegistered
                         SetEnabledDeleteButton(False)
                         SetEnabledDefaultButton(False)
                         SetEnabledRemoveDefaultButton(False)
@@ -559,15 +559,15 @@ Public Class MfpPrefixSuffixSetting
             For intRow = 0 To .SelectedItems.Count - 1
                 intIndex = CType(.SelectedItems(intRow).Tag, Integer)
                 ' Slots that exist on the device are marked for deletion. Added slots were never
-                ' on the device, so they simply return to Newflag. Slots already flagged
-                ' DeleteFlag or Newflag keep their flag.
+                ' on the device, so they simply return to NotRegistered. Slots already flagged
+                ' Deleted or NotRegistered keep their flag.
                 Select Case Me.EditFlagData(intIndex)
-                    Case EEditFlag.Modifiedflag, EEditFlag.NowUseflag
-                        Me.EditFlagData(intIndex) = EEditFlag.DeleteFlag
-                    Case EEditFlag.Addflag
-                        Me.EditFlagData(intIndex) = EEditFlag.Newflag
-                    Case EEditFlag.ResistMissflag, EEditFlag.DeleteMissflag
-                        Me.EditFlagData(intIndex) = EEditFlag.Newflag
+                    Case EEditFlag.Modified, EEditFlag.Registered
+                        Me.EditFlagData(intIndex) = EEditFlag.Deleted
+                    Case EEditFlag.Appended
+                        Me.EditFlagData(intIndex) = EEditFlag.NotRegistered
+                    Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
+                        Me.EditFlagData(intIndex) = EEditFlag.NotRegistered
                 End Select
 
                 '初期化（削除時メモリ上のデータを初期化する）
@@ -622,10 +622,10 @@ Public Class MfpPrefixSuffixSetting
                 Else
                     'New　または 無変更からの移行だった場合のみ、変更とする
                     Select Case bOriginalData
-                        Case EEditFlag.NowUseflag
-                            EditFlagData(intIndex) = EEditFlag.Modifiedflag
-                        Case EEditFlag.Newflag
-                            EditFlagData(intIndex) = EEditFlag.Addflag
+                        Case EEditFlag.Registered
+                            EditFlagData(intIndex) = EEditFlag.Modified
+                        Case EEditFlag.NotRegistered
+                            EditFlagData(intIndex) = EEditFlag.Appended
                     End Select
                 End If
                 PrefixData(intIndex) = .EditScan.PrefixSettingList(intIndex).Prefix
@@ -661,10 +661,10 @@ Public Class MfpPrefixSuffixSetting
 
                 With m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(intIndex)
 
-                    If .EditFlag = EEditFlag.Modifiedflag Or _
-                        .EditFlag = EEditFlag.ResistMissflag Or _
-                        .EditFlag = EEditFlag.NowUseflag Or _
-                        .EditFlag = EEditFlag.Addflag Then
+                    If .EditFlag = EEditFlag.Modified Or _
+                        .EditFlag = EEditFlag.OnError Or _
+                        .EditFlag = EEditFlag.Registered Or _
+                        .EditFlag = EEditFlag.Appended Then
                         Return True
                     End If
 
@@ -772,6 +772,16 @@ Public Class MfpPrefixSuffixSetting
         'デフォルトNone
         Return "None"
     End Function
+
+    ''' <summary>
+    ''' Draws each row's state again (its edit state and the default mark), after the default
+    ''' changed.
+    ''' </summary>
+    Private Sub setListViewItemStatus()
+        For Each objListViewItem As ListViewItem In Me.lstData.Items
+            Me.DispListViewItem(objListViewItem)
+        Next
+    End Sub
 
 End Class 'MfpPrefixSuffixSetting
 End Namespace

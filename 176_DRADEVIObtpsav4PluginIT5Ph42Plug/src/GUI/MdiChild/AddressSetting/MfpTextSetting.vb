@@ -134,11 +134,11 @@ Partial Public Class MfpTextSetting : Inherits AbstractMfpView
         ' A pending NoEntry change shows image 1 (red). A pending Delete shows image 2, the same
         ' icon as an unregistered entry. Any other flag falls back to IsEntry.
         Select Case objContentSetting.EditFlag
-            Case CEnumDefine.EEditFlag.NoEntry
+            Case CEnumDefine.EEditFlag.NotRegistered
                 '無登録に変更(赤)
                 ret = IMAGE_INDEX_DELETE
 
-            Case CEnumDefine.EEditFlag.Delete
+            Case CEnumDefine.EEditFlag.Deleted
                 ret = IMAGE_INDEX_NO_ENTRY
 
             Case Else
@@ -447,22 +447,22 @@ Partial Public Class MfpTextSetting : Inherits AbstractMfpView
         For tmp = 0 To Me.lstTitle.SelectedItems.Count - 1
             obj = SelectedObject(tmp)
 
-            ' None and ChangedFromNoentry become NoEntry. Registed, Deleted and ChangedFromRegit
-            ' become Delete. Other flags stay as they are.
+            ' NotRegistered and Appended become NotRegistered. Registered, Deleted and Modified
+            ' become Deleted. Other flags stay as they are.
             Select Case obj.EditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.None _
-                   , Device.Common.CEnumDefine.EEditFlag.ChangedFromNoentry
+                Case Device.Common.CEnumDefine.EEditFlag.NotRegistered _
+                   , Device.Common.CEnumDefine.EEditFlag.Appended
                     '無登録→無登録or無登録→削除(未設定→無登録に変更or追加)
-                    obj.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoEntry
+                    obj.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                Case Device.Common.CEnumDefine.EEditFlag.Registed
+                Case Device.Common.CEnumDefine.EEditFlag.Registered
                     '登録済み→削除
-                    obj.EditFlag = Device.Common.CEnumDefine.EEditFlag.Delete
+                    obj.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
 
                 Case Device.Common.CEnumDefine.EEditFlag.Deleted _
-                   , Device.Common.CEnumDefine.EEditFlag.ChangedFromRegit
+                   , Device.Common.CEnumDefine.EEditFlag.Modified
                     '削除→削除or削除→無登録(削除→未設定or無登録に変更)
-                    obj.EditFlag = Device.Common.CEnumDefine.EEditFlag.Delete
+                    obj.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
 
             End Select
             ' Runs for every selected entry whatever its flag, so a cleared text is never left as
@@ -524,8 +524,8 @@ Partial Public Class MfpTextSetting : Inherits AbstractMfpView
 
             Dim obj As CContentSetting = Me.GetObject(intIndex)
             ' The flag is judged against the DeviceDataB02 entry. Content equal to it restores
-            ' that entry's flag. Otherwise ChangedFromNoentry becomes None and Delete becomes
-            ' Registed, and any other flag is kept.
+            ' that entry's flag. Otherwise NotRegistered becomes Appended and Registered becomes
+            ' Modified, and any other flag is kept.
             intFlag = Me.GetOriginalInfo(intIndex).EditFlag
             If edit.EditScan.ContentSettingList.Item(intIndex). _
                 Content.Equals(Me.GetOriginalInfo(intIndex).Content) Then
@@ -533,13 +533,13 @@ Partial Public Class MfpTextSetting : Inherits AbstractMfpView
                 obj.EditFlag = intFlag
             Else
                 Select Case intFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.ChangedFromNoentry
+                    Case Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         '無登録
-                        obj.EditFlag = Device.Common.CEnumDefine.EEditFlag.None
+                        obj.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
 
-                    Case Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case Device.Common.CEnumDefine.EEditFlag.Registered
                         '削除
-                        obj.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registed
+                        obj.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
 
                 End Select
             End If
@@ -581,6 +581,16 @@ Partial Public Class MfpTextSetting : Inherits AbstractMfpView
 
 #End Region
 #End Region
+
+    ''' <summary>
+    ''' Draws each row's state again (its edit state and the default mark), after the default
+    ''' changed.
+    ''' </summary>
+    Private Sub setListViewItemStatus()
+        For Each objListViewItem As ListViewItem In Me.lstTitle.Items
+            Me.DispListViewItem(objListViewItem)
+        Next
+    End Sub
 
 End Class
 End Namespace

@@ -97,12 +97,12 @@ Public Class MfpTitleSetting
     ''' <remarks></remarks>
     Private Function GetImageIndex(ByVal objSubjectSetting As DataObjectV613.Device.AdminSetting.Permanent.Parameter.CSubjectSetting) As Integer
 
-        ' Delete and AddDelete flags decide the icon before IsEntry is checked, so a cleared entry
+        ' Deleted and NotRegistered flags decide the icon before IsEntry is checked, so a cleared entry
         ' never shows as registered.
         Select Case objSubjectSetting.EditFlag
-            Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete
+            Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Return IMAGE_INDEX_DELETE
-            Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.AddDelete
+            Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 Return IMAGE_INDEX_NO_ENTRY
         End Select
 
@@ -318,18 +318,16 @@ Public Class MfpTitleSetting
         For lngIndex = 0 To lstTitle.SelectedItems.Count - 1
             objSubjectSetting = SelectedObject(lngIndex)
 
-            ' Deleting repeatedly is idempotent because Delete and AddDelete fall through
-            ' unchanged. A saved entry (No or Modify) becomes Delete. An entry with Add, Default
-            ' or DeleteDefault becomes AddDelete.
+            ' Deleting repeatedly is idempotent because Deleted and NotRegistered fall through
+            ' unchanged. A saved entry (Registered or Modified) becomes Deleted. An appended entry
+            ' becomes NotRegistered.
             Select Case objSubjectSetting.EditFlag
-                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.No
-                    objSubjectSetting.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
-                    objSubjectSetting.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.AddDelete
-                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.DeleteDefault, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Default
-                    objSubjectSetting.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.AddDelete
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objSubjectSetting.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
+                    objSubjectSetting.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 Case Else
-                    'In Case of CEnumDefine.EEditFlag.Delete or AddDelete, Do Nothing
+                    'In Case of CEnumDefine.EEditFlag.Deleted or NotRegistered, Do Nothing
             End Select
 
             ' A cleared subject can no longer stay the default.
@@ -392,18 +390,18 @@ Public Class MfpTitleSetting
             Dim lblFlag As DataObjectV613.Device.Common.CEnumDefine.EEditFlag = GetOriginalInfo(lngIndex).EditFlag
 
             ' If the title matches the value in DeviceDataB02, the stored flag is restored, so
-            ' editing back to the original undoes a Modify. Otherwise No becomes Modify and
-            ' AddDelete becomes Add. Any other flag keeps its current value.
+            ' editing back to the original undoes a change. Otherwise Registered becomes Modified and
+            ' NotRegistered becomes Appended. Any other flag keeps its current value.
             If (objMyForm.EditScan.SubjectSettingList(lngIndex).SubjectTitle.Equals(GetOriginalInfo(lngIndex).SubjectTitle)) Then
                 objSubjectSetting.EditFlag = lblFlag
             Else
 
                 Select Case lblFlag
 
-                    Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.No
-                        objSubjectSetting.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.AddDelete
-                        objSubjectSetting.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
+                    Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
+                        objSubjectSetting.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                        objSubjectSetting.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
 
                 End Select
             End If
@@ -437,6 +435,16 @@ Public Class MfpTitleSetting
     End Function
 
 #End Region
+
+    ''' <summary>
+    ''' Draws each row's state again (its edit state and the default mark), after the default
+    ''' changed.
+    ''' </summary>
+    Private Sub setListViewItemStatus()
+        For Each objListViewItem As ListViewItem In Me.lstTitle.Items
+            Me.DispListViewItem(objListViewItem)
+        Next
+    End Sub
 
 End Class
 End Namespace

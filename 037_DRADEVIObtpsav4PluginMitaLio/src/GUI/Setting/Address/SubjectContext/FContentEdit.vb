@@ -1,3 +1,4 @@
+' Plug-ins 173, 176 and 035 compile this file too, with IOPPH20PLUGIN, IT5PH42PLUGIN or DENEBRENNEVOPH10PLUGIN defined: their names and device data are V3.4's, V6.1.3's and V7.1's (MfpData).
 Imports DRADEVIO.bt.psa.v4.Resource.Define
 #If IOPPH20PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define.Objects.Defines
@@ -5,6 +6,18 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.AdminSetting.Permanent
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.UserComponent
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
+#ElseIf IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Define.Objects.Defines
+Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.AdminSetting.Permanent
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.GUI.UserComponent
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Define.Objects.Defines
+Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.AdminSetting.Permanent
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.UserComponent
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Define.Objects.Defines
 Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting.Permanent

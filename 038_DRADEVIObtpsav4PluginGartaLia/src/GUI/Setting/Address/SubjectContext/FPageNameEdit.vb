@@ -2,8 +2,20 @@ Option Strict On
 Option Explicit On
 Option Infer Off
 
+' Plug-ins 176 and 035 compile this file too, with IT5PH42PLUGIN or DENEBRENNEVOPH10PLUGIN defined: their names and device data are V6.1.3's and V7.1's (MfpData).
+#If IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV613
+Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.Address.Parameter
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV71
+Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.Parameter
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV42
 Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV42
+#End If
 
 Namespace GUI.Setting.Address.SubjectContext
 ''' <summary>ページ名編集</summary>
@@ -59,11 +71,11 @@ Partial Public Class FPageNameEdit
     ''' </summary>
     ''' <value></value>
     ''' <remarks>[プロパティ]編集するページ名情報</remarks>
-    Public Property EditPageName() As DataObjectV42.Device.Address.Parameter.CProgramPageNameList
+    Public Property EditPageName() As MfpData.Device.Address.Parameter.CProgramPageNameList
         Get
             Return myEditPageName
         End Get
-        Set(ByVal Value As DataObjectV42.Device.Address.Parameter.CProgramPageNameList)
+        Set(ByVal Value As MfpData.Device.Address.Parameter.CProgramPageNameList)
             myEditPageName = Value
         End Set
     End Property
@@ -73,8 +85,8 @@ Partial Public Class FPageNameEdit
     ''' </summary>
     ''' <value></value>
     ''' <remarks>[プロパティ]編集開始前のページ情報</remarks>
-    Public WriteOnly Property OriginalPageName() As DataObjectV42.Device.Address.Parameter.CProgramPageNameList
-        Set(ByVal Value As DataObjectV42.Device.Address.Parameter.CProgramPageNameList)
+    Public WriteOnly Property OriginalPageName() As MfpData.Device.Address.Parameter.CProgramPageNameList
+        Set(ByVal Value As MfpData.Device.Address.Parameter.CProgramPageNameList)
             myOriginalPageName = Value
         End Set
     End Property

@@ -1,10 +1,16 @@
-' Plug-ins 172 and 174 compile this file too, with IOPPH10PLUGIN or IT5PH33PLUGIN defined: their names and device data are V4.0's and V6.7's (MfpData).
+' Plug-ins 172, 174, 176 and 035 compile this file too, with IOPPH10PLUGIN, IT5PH33PLUGIN, IT5PH42PLUGIN or DENEBRENNEVOPH10PLUGIN defined: their names and device data are V4.0's, V6.7's, V6.1.3's and V7.1's (MfpData).
 #If IOPPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
 #ElseIf IT5PH33PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
+#ElseIf IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
