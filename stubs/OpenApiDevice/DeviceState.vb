@@ -19,6 +19,8 @@
 '     to 0; a message whose family has no element of its own uses the family whose List it names;
 '     with a Wrap attribute a Get returns them inside that element (OpenAPI 1.0's AbbrList).
 '     a Set of <F>List (AppReqSetAbbrList) adds the entries of its list element to family <F>;
+'   - a Set that sends one entry's fields without the entry (AppReqSetProgramPageName) changes that
+'     entry of the setting's list whose element has a Key attribute;
 '     with a Max attribute the list takes no entry beyond that many, as a full device refuses it;
 ' A Set that carries a file stores the file with its payload; a Get of the same family whose
 ' fields all match those of a stored file returns the payload and the file.
@@ -340,6 +342,17 @@ Public Class DeviceState
             Next
             Return
         End If
+        ' A Set that sends the fields of one entry without the entry (AppReqSetProgramPageName: Index
+        ' and Name) changes the entry of that key in a keyed list the setting keeps.
+        For Each list As XmlElement In kept.ChildNodes.OfType(Of XmlElement)().Where(Function(f) f.HasAttribute("Key")).ToList()
+            Dim listKey As String = list.GetAttribute("Key")
+            Dim first As XmlElement = list.ChildNodes.OfType(Of XmlElement)().FirstOrDefault()
+            If first Is Nothing OrElse Not sent.Exists(Function(f) f.LocalName = listKey) OrElse kept.Item(listKey) IsNot Nothing Then Continue For
+            Dim entry As XmlElement = kept.OwnerDocument.CreateElement(first.LocalName)
+            sent.ForEach(Sub(f) entry.AppendChild(kept.OwnerDocument.ImportNode(f, True)))
+            SetFields(list, New List(Of XmlElement) From {entry}, level + 1)
+            Return
+        Next
         If level > 1 Then
             For Each field As XmlElement In kept.ChildNodes.OfType(Of XmlElement)().ToList()
                 If Not sent.Exists(Function(f) f.LocalName = field.LocalName) Then kept.RemoveChild(field)

@@ -327,4 +327,34 @@ Public Class Plugin001Tests
         Assert.Equal("lab@example.com", key.SendConfiguration.AddressInfo.EmailMode.ToInfo)
     End Sub
 
+    <Fact>
+    Public Sub TextEditedOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim textView As Form = ShowFunction(view, CAmrPh10PluginTypes.FunctionTreeNodeType.AddressTextType, "MfpTextSetting")
+        Dim texts As ListView = Find(Of ListView)(textView, "lstTitle")
+        texts.SelectedItems.Clear()
+        texts.Items(0).Selected = True
+        Assert.Equal({"FContentEdit"}, Answering(Sub() Find(Of Button)(textView, "btnEdit_AcsD").PerformClick(),
+                                                 Sub(dialog) Find(Of GUI.UserComponent.PsaInputText)(dialog, "txtMailInfo").Text = "The scan is attached."))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim scan = Open(NewPlugin()).TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan
+        Assert.Equal("The scan is attached.", scan.ContentSettingList(0).Content)
+    End Sub
+
+    <Fact>
+    Public Sub PageNameEditedOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim pageView As Form = ShowFunction(view, CAmrPh10PluginTypes.FunctionTreeNodeType.AddressPageName, "MfpPageNameSetting")
+        Dim pages As ListView = Find(Of ListView)(pageView, "lstTitle")
+        pages.SelectedItems.Clear()
+        pages.Items(0).Selected = True
+        Assert.Equal({"FPageNameEdit"}, Answering(Sub() Find(Of Button)(pageView, "btnEdit_AcsD").PerformClick(),
+                                                  Sub(dialog) Find(Of GUI.UserComponent.PsaInputText)(dialog, "txtPageName").Text = "Scans"))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim names = Open(NewPlugin()).TargetDevice.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList
+        Assert.Equal("Scans", names(0).Name)
+    End Sub
+
 End Class

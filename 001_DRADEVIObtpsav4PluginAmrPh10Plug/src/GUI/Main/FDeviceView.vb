@@ -232,7 +232,9 @@ Namespace GUI.Main
                      CAmrPh10PluginTypes.FunctionTreeNodeType.AddressRootType, _
                      CAmrPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, _
                      CAmrPh10PluginTypes.FunctionTreeNodeType.AddressGroupType, _
-                     CAmrPh10PluginTypes.FunctionTreeNodeType.AddressProgramType
+                     CAmrPh10PluginTypes.FunctionTreeNodeType.AddressProgramType, _
+                     CAmrPh10PluginTypes.FunctionTreeNodeType.AddressTextType, _
+                     CAmrPh10PluginTypes.FunctionTreeNodeType.AddressPageName
                     Return True
             End Select
             Return False
@@ -258,6 +260,10 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
                 Case CAmrPh10PluginTypes.FunctionTreeNodeType.AddressProgramType
                     Return New MdiChild.AddressSetting.MfpProgramKeySetting(info, device, m_ParameterInfo)
+                Case CAmrPh10PluginTypes.FunctionTreeNodeType.AddressTextType
+                    Return New MdiChild.AddressSetting.MfpTextSetting(info, device, m_ParameterInfo)
+                Case CAmrPh10PluginTypes.FunctionTreeNodeType.AddressPageName
+                    Return New MdiChild.AddressSetting.MfpPageNameSetting(info, device, m_ParameterInfo)
             End Select
             Return Nothing
         End Function

@@ -19,6 +19,9 @@ Namespace GUI.UserComponent
             Text
             [Char]
             IPAddress
+            ' A text of several lines (plug-in 037's text editor), and a page name (038's editor).
+            ieMultiLine
+            TextBox
         End Enum
 
         Public Sub New()
@@ -50,6 +53,7 @@ Namespace GUI.UserComponent
             If objDefine IsNot Nothing AndAlso Integer.TryParse(objDefine.MaxLength, intMax) AndAlso intMax > 0 Then
                 Me.MaxLength = intMax
             End If
+            If enmType = ControlType.ieMultiLine Then Me.Multiline = True
             If enmType = ControlType.Necessary AndAlso objLabelNecessary IsNot Nothing AndAlso objTitle IsNot Nothing Then
                 objTitle.Text = objLabelNecessary.Text & objTitle.Text
             End If

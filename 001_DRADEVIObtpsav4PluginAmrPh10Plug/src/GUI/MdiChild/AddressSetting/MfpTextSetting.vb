@@ -213,6 +213,16 @@ Partial Public Class MfpTextSetting
         myOriginalDefaultContentNo = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ScanDefault.SendDetailMode.Email.ContentNo
     End Sub
 
+    ''' <summary>
+    ''' Draws each row's state again (its edit state and the default mark), after the default text
+    ''' changed.
+    ''' </summary>
+    Private Sub setListViewItemStatus()
+        For Each objListViewItem As ListViewItem In Me.lstTitle.Items
+            Me.DispListViewItem(objListViewItem)
+        Next
+    End Sub
+
     Public Sub SetButtonsEnabled()
         Select Case lstTitle.SelectedItems.Count
             Case 0

@@ -1,4 +1,4 @@
-' Plug-ins 173, 176 and 035 compile this file too, with IOPPH20PLUGIN, IT5PH42PLUGIN or DENEBRENNEVOPH10PLUGIN defined: their names and device data are V3.4's, V6.1.3's and V7.1's (MfpData).
+' Plug-ins 173, 176, 035, 001 and 170 compile this file too, with IOPPH20PLUGIN, IT5PH42PLUGIN, DENEBRENNEVOPH10PLUGIN, AMRPH10PLUGIN or PELMEDOR defined: their names and device data are V3.4's, V6.1.3's, V7.1's, V4.1's and V6.2's (MfpData).
 Imports DRADEVIO.bt.psa.v4.Resource.Define
 #If IOPPH20PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define.Objects.Defines
@@ -18,6 +18,18 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.AdminSetting.Permanent
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.UserComponent
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
+#ElseIf AMRPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Define.Objects.Defines
+Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Permanent
+Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Library
+Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.GUI.UserComponent
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV41
+#ElseIf PELMEDOR Then
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Define.Objects.Defines
+Imports DRADEVIO.bt.psa.v4.DataObjectV62.Device.AdminSetting.Permanent
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Library
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.UserComponent
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV62
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Define.Objects.Defines
 Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting.Permanent

@@ -2,7 +2,7 @@ Option Strict On
 Option Explicit On
 Option Infer Off
 
-' Plug-ins 176 and 035 compile this file too, with IT5PH42PLUGIN or DENEBRENNEVOPH10PLUGIN defined: their names and device data are V6.1.3's and V7.1's (MfpData).
+' Plug-ins 176, 035, 001 and 170 compile this file too, with IT5PH42PLUGIN, DENEBRENNEVOPH10PLUGIN, AMRPH10PLUGIN or PELMEDOR defined: their names and device data are V6.1.3's, V7.1's, V4.1's and V6.2's (MfpData).
 #If IT5PH42PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV613
 Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.Address.Parameter
@@ -11,6 +11,14 @@ Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
 Imports DRADEVIO.bt.psa.v4.DataObjectV71
 Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.Parameter
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
+#ElseIf AMRPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV41
+Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.Address.Parameter
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV41
+#ElseIf PELMEDOR Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV62
+Imports DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address.Parameter
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV62
 #Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV42
 Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter
