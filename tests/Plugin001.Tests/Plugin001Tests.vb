@@ -357,4 +357,22 @@ Public Class Plugin001Tests
         Assert.Equal("Scans", names(0).Name)
     End Sub
 
+    <Fact>
+    Public Sub PrefixAndSuffixEditedOnTheirPageAreWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim prefixView As Form = ShowFunction(view, CAmrPh10PluginTypes.FunctionTreeNodeType.AddressPrefixSuffixType, "MfpPrefixSuffixSetting")
+        Dim rows As ListView = Find(Of ListView)(prefixView, "lstData")
+        rows.SelectedItems.Clear()
+        rows.Items(0).Selected = True
+        Assert.Equal({"FSingleEdit"}, Answering(Sub() Find(Of Button)(prefixView, "btnEdit_AcsD").PerformClick(),
+                                                Sub(dialog)
+                                                    Find(Of TextBox)(dialog, "txtPrefix").Text = "9"
+                                                    Find(Of TextBox)(dialog, "txtSuffix").Text = "*"
+                                                End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim scan = Open(NewPlugin()).TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan
+        Assert.Equal({"9", "*"}, {scan.PrefixSettingList(0).Prefix, scan.SuffixSettingList(0).Suffix})
+    End Sub
+
 End Class

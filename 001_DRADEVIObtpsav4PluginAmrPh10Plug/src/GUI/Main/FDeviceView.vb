@@ -234,7 +234,8 @@ Namespace GUI.Main
                      CAmrPh10PluginTypes.FunctionTreeNodeType.AddressGroupType, _
                      CAmrPh10PluginTypes.FunctionTreeNodeType.AddressProgramType, _
                      CAmrPh10PluginTypes.FunctionTreeNodeType.AddressTextType, _
-                     CAmrPh10PluginTypes.FunctionTreeNodeType.AddressPageName
+                     CAmrPh10PluginTypes.FunctionTreeNodeType.AddressPageName, _
+                     CAmrPh10PluginTypes.FunctionTreeNodeType.AddressPrefixSuffixType
                     Return True
             End Select
             Return False
@@ -264,6 +265,8 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpTextSetting(info, device, m_ParameterInfo)
                 Case CAmrPh10PluginTypes.FunctionTreeNodeType.AddressPageName
                     Return New MdiChild.AddressSetting.MfpPageNameSetting(info, device, m_ParameterInfo)
+                Case CAmrPh10PluginTypes.FunctionTreeNodeType.AddressPrefixSuffixType
+                    Return New MdiChild.AddressSetting.MfpPrefixSuffixSetting(info, device, m_ParameterInfo)
             End Select
             Return Nothing
         End Function

@@ -216,7 +216,8 @@ Namespace GUI.Main
                      CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AddressRootType, _
                      CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, _
                      CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AddressGroupType, _
-                     CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AddressProgramType
+                     CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AddressProgramType, _
+                     CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AddressPrefixSuffixType
                     Return True
             End Select
             Return False
@@ -240,6 +241,8 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
                 Case CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AddressProgramType
                     Return New MdiChild.AddressSetting.MfpProgramKeySetting(info, device, m_ParameterInfo)
+                Case CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AddressPrefixSuffixType
+                    Return New MdiChild.AddressSetting.MfpPrefixSuffixSetting(info, device, m_ParameterInfo)
             End Select
             Return Nothing
         End Function

@@ -101,20 +101,20 @@ Public Class MfpPrefixSuffixSetting
     '
     ' 備考　　：
     '===============================================================================================
-    Private Default Property EditFlagData(ByVal intIndex As Integer) As EEditFlag
+    Private Property EditFlagData(ByVal intIndex As Integer) As EEditFlag
         Get
-            ' Prefix and suffix at the same index form one row with one status. Both Disabled
-            ' gives Disabled, one Registed with the other Disabled gives Registed, and any other
-            ' pair reports the prefix flag. For example, Prefix Add with Suffix Disabled shows
+            ' Prefix and suffix at the same index form one row with one status. Both NotRegistered
+            ' gives NotRegistered, one Registered with the other NotRegistered gives Registered, and any other
+            ' pair reports the prefix flag. For example, Prefix Add with Suffix NotRegistered shows
             ' Add.
             Dim PrefixEF As EEditFlag = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Item(intIndex).EditFlag
             Dim SuffixEF As EEditFlag = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Item(intIndex).EditFlag
-            If PrefixEF = EEditFlag.Disabled And SuffixEF = EEditFlag.Disabled Then
-                Return EEditFlag.Disabled
-            ElseIf PrefixEF = EEditFlag.Registed And SuffixEF = EEditFlag.Disabled Then
-                Return EEditFlag.Registed
-            ElseIf PrefixEF = EEditFlag.Disabled And SuffixEF = EEditFlag.Registed Then
-                Return EEditFlag.Registed
+            If PrefixEF = EEditFlag.NotRegistered And SuffixEF = EEditFlag.NotRegistered Then
+                Return EEditFlag.NotRegistered
+            ElseIf PrefixEF = EEditFlag.Registered And SuffixEF = EEditFlag.NotRegistered Then
+                Return EEditFlag.Registered
+            ElseIf PrefixEF = EEditFlag.NotRegistered And SuffixEF = EEditFlag.Registered Then
+                Return EEditFlag.Registered
             Else
                 Return PrefixEF
             End If
@@ -143,13 +143,13 @@ Public Class MfpPrefixSuffixSetting
     Private ReadOnly Property OriginalEditFlagData(ByVal intIndex As Integer) As EEditFlag
         Get
             ' DeviceDataB02 holds the values first read from the device and is only read here. The
-            ' result is reduced to two states: Disabled when both entries are Disabled, Registed
+            ' result is reduced to two states: NotRegistered when both entries are NotRegistered, Registered
             ' otherwise.
             Dim oScan As CScan = DirectCast(m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan, CScan)
-            If oScan.PrefixSettingList.Item(intIndex).EditFlag = EEditFlag.Disabled And oScan.SuffixSettingList.Item(intIndex).EditFlag = EEditFlag.Disabled Then
-                OriginalEditFlagData = EEditFlag.Disabled
+            If oScan.PrefixSettingList.Item(intIndex).EditFlag = EEditFlag.NotRegistered And oScan.SuffixSettingList.Item(intIndex).EditFlag = EEditFlag.NotRegistered Then
+                OriginalEditFlagData = EEditFlag.NotRegistered
             Else
-                OriginalEditFlagData = EEditFlag.Registed
+                OriginalEditFlagData = EEditFlag.Registered
             End If
             oScan = Nothing
         End Get
@@ -290,16 +290,16 @@ Public Class MfpPrefixSuffixSetting
         GetImageIndex = IMAGE_INDEX_NO_ENTRY
 
         Select Case EditFlagData(intIndex)
-            Case EEditFlag.Disabled
+            Case EEditFlag.NotRegistered
                 '未登録
                 GetImageIndex = IMAGE_INDEX_NO_ENTRY
-            Case EEditFlag.Delete
+            Case EEditFlag.Deleted
                 '削除済み
                 GetImageIndex = IMAGE_INDEX_DELETE
-            ' RegistedFixed shows the same image as an empty row.
-            Case EEditFlag.RegistedFixed
+            ' OnErrorDuplicate shows the same image as an empty row.
+            Case EEditFlag.OnErrorDuplicate
                 GetImageIndex = IMAGE_INDEX_NO_ENTRY
-            ' Registed, RegistedWillChange, Add and DeleteAndChange all show the registered image.
+            ' Registered, Modified, Add and OnError all show the registered image.
             Case Else
                 '登録済み
                 GetImageIndex = IMAGE_INDEX_REGISTED
@@ -458,7 +458,7 @@ Public Class MfpPrefixSuffixSetting
                 intIndex = lstData.SelectedItems(0).Tag
                 ' A row already marked Delete or still empty cannot be deleted again.
                 Select Case EditFlagData(intIndex)
-                    Case EEditFlag.Delete, EEditFlag.Disabled
+                    Case EEditFlag.Deleted, EEditFlag.NotRegistered
                         SetEnabledDeleteButton(False)            '削除の使用を許可しない
                     Case Else
                         SetEnabledDeleteButton(True)
@@ -599,17 +599,17 @@ Public Class MfpPrefixSuffixSetting
         For intCount As Integer = 0 To lstData.SelectedItems.Count - 1
             intRow = lstData.SelectedItems(intCount).Tag
 
-            ' Registed and RegistedWillChange become Delete. Add, RegistedFixed and
-            ' DeleteAndChange become Disabled. Rows already Delete or Disabled keep their flag.
+            ' Registered and Modified become Delete. Add, OnErrorDuplicate and
+            ' OnError become NotRegistered. Rows already Delete or NotRegistered keep their flag.
             Select Case EditFlagData(intRow)
-                Case EEditFlag.RegistedWillChange, EEditFlag.Registed
+                Case EEditFlag.Modified, EEditFlag.Registered
                     '登録済または編集済のデータを削除する場合、Delete(削除)にする
-                    EditFlagData(intRow) = EEditFlag.Delete
-                Case EEditFlag.Add
-                    '新規追加のデータを削除する場合、Disabled(未登録)にする
-                    EditFlagData(intRow) = EEditFlag.Disabled
-                Case EEditFlag.RegistedFixed, EEditFlag.DeleteAndChange
-                    EditFlagData(intRow) = EEditFlag.Disabled
+                    EditFlagData(intRow) = EEditFlag.Deleted
+                Case EEditFlag.Appended
+                    '新規追加のデータを削除する場合、NotRegistered(未登録)にする
+                    EditFlagData(intRow) = EEditFlag.NotRegistered
+                Case EEditFlag.OnErrorDuplicate, EEditFlag.OnError
+                    EditFlagData(intRow) = EEditFlag.NotRegistered
             End Select
 
             ' The text is cleared for every selected row, whatever its flag was.
@@ -656,9 +656,9 @@ Public Class MfpPrefixSuffixSetting
             .OriginalScan = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.Copy
 
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ' Only Registed or Disabled can come back here. If both edited entries equal the
-                ' device originals, the row returns to its original flag. Otherwise Registed
-                ' becomes RegistedWillChange and Disabled becomes Add.
+                ' Only Registered or NotRegistered can come back here. If both edited entries equal the
+                ' device originals, the row returns to its original flag. Otherwise Registered
+                ' becomes Modified and NotRegistered becomes Add.
                 intSetting = Me.OriginalEditFlagData(intRow)
                 '編集後、データと元データが一致した時、初期データに戻す
                 If .EditScan.PrefixSettingList(intRow).Equals(m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(intRow)) And _
@@ -666,10 +666,10 @@ Public Class MfpPrefixSuffixSetting
                     Me.EditFlagData(intRow) = intSetting
                 Else
                     Select Case intSetting
-                        Case EEditFlag.Registed
-                            Me.EditFlagData(intRow) = EEditFlag.RegistedWillChange
-                        Case EEditFlag.Disabled
-                            Me.EditFlagData(intRow) = EEditFlag.Add
+                        Case EEditFlag.Registered
+                            Me.EditFlagData(intRow) = EEditFlag.Modified
+                        Case EEditFlag.NotRegistered
+                            Me.EditFlagData(intRow) = EEditFlag.Appended
                     End Select
                 End If
 
@@ -718,10 +718,10 @@ Public Class MfpPrefixSuffixSetting
             intIndex = lstData.SelectedItems(intCnt).Index
             With m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Item(intIndex)
                 '削除可能であれば
-                If .EditFlag = EEditFlag.RegistedWillChange Or _
-                    .EditFlag = EEditFlag.RegistedFixed Or _
-                    .EditFlag = EEditFlag.Registed Or _
-                    .EditFlag = EEditFlag.Add Then
+                If .EditFlag = EEditFlag.Modified Or _
+                    .EditFlag = EEditFlag.OnErrorDuplicate Or _
+                    .EditFlag = EEditFlag.Registered Or _
+                    .EditFlag = EEditFlag.Appended Then
                     Return True
                 End If
             End With

@@ -1,7 +1,16 @@
-' Plug-ins 172, 174, 176 and 035 compile this file too, with IOPPH10PLUGIN, IT5PH33PLUGIN, IT5PH42PLUGIN or DENEBRENNEVOPH10PLUGIN defined: their names and device data are V4.0's, V6.7's, V6.1.3's and V7.1's (MfpData).
+' Plug-ins 172, 174, 176, 035, 001, 169 and 170 compile this file too, with IOPPH10PLUGIN, IT5PH33PLUGIN, IT5PH42PLUGIN, DENEBRENNEVOPH10PLUGIN, AMRPH10PLUGIN, GSMIOPPH10PLUGIN or PELMEDOR defined: their names and device data are V4.0's, V6.7's, V6.1.3's, V7.1's, V4.1's, V3.4.5's and V6.2's (MfpData).
 #If IOPPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
+#ElseIf PELMEDOR Then
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV62
+#ElseIf GSMIOPPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV345
+#ElseIf AMRPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV41
 #ElseIf IT5PH33PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
