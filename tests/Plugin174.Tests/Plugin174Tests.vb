@@ -205,6 +205,28 @@ Public Class Plugin174Tests
     End Sub
 
     <Fact>
+    Public Sub PrefixAndSuffixEditedOnThePageAreWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim pairView As Form = ShowFunction(view, CIT5Ph33PluginTypes.FunctionTreeNodeType.AddressPrefixSuffixType, "MfpPrefixSuffixSetting")
+        Dim pairs As ListView = Find(Of ListView)(pairView, "lstData")
+        ' The user picks the free second pair and gives it a prefix and a suffix.
+        pairs.SelectedItems.Clear()
+        pairs.Items(1).Selected = True
+        Assert.Equal({"FSingleEdit"}, Answering(Sub() Find(Of Button)(pairView, "btnEdit_AcsD").PerformClick(),
+                                                Sub(dialog)
+                                                    Find(Of TextBox)(dialog, "txtPrefix").Text = "9"
+                                                    Find(Of TextBox)(dialog, "txtSuffix").Text = "*"
+                                                End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        With reopened.TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan
+            Assert.Equal({"0", "9"}, .PrefixSettingList.Cast(Of DRADEVIO.bt.psa.v4.DataObjectV67.Device.AdminSetting.Permanent.Parameter.CPrefixSetting).Select(Function(p) p.Prefix))
+            Assert.Equal({"#", "*"}, .SuffixSettingList.Cast(Of DRADEVIO.bt.psa.v4.DataObjectV67.Device.AdminSetting.Permanent.Parameter.CSuffixSetting).Select(Function(p) p.Suffix))
+        End With
+    End Sub
+
+    <Fact>
     Public Sub LocalFileSavedAndOpenedAgainGivesTheSameData()
         Dim plugin As CIT5Ph33Plugin = NewPlugin()
         Dim view As FDeviceView = Open(plugin)

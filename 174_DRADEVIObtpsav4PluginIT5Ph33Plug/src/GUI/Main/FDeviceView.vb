@@ -223,6 +223,7 @@ Namespace GUI.Main
                      CIT5Ph33PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, _
                      CIT5Ph33PluginTypes.FunctionTreeNodeType.AddressGroupType, _
                      CIT5Ph33PluginTypes.FunctionTreeNodeType.AddressProgramType, _
+                     CIT5Ph33PluginTypes.FunctionTreeNodeType.AddressPrefixSuffixType, _
                      CIT5Ph33PluginTypes.FunctionTreeNodeType.BoxList
                     Return True
             End Select
@@ -249,6 +250,8 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
                 Case CIT5Ph33PluginTypes.FunctionTreeNodeType.AddressProgramType
                     Return New MdiChild.AddressSetting.MfpProgramKeySetting(info, device, m_ParameterInfo)
+                Case CIT5Ph33PluginTypes.FunctionTreeNodeType.AddressPrefixSuffixType
+                    Return New MdiChild.AddressSetting.MfpPrefixSuffixSetting(info, device, m_ParameterInfo)
                 Case CIT5Ph33PluginTypes.FunctionTreeNodeType.BoxList
                     Return New MdiChild.BoxInfo.MfpBoxList(info, device, m_ParameterInfo)
             End Select

@@ -1,6 +1,5 @@
 Imports System.Windows.Forms
 Imports System.Resources.ResourceManager
-Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 Imports DRADEVIO.bt.psa.v4.DataObjectV67
 Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device
@@ -62,9 +61,9 @@ Public Class MfpPrefixSuffixSetting
         End Get
     End Property
     ''' <summary>
-    ''' Merges the prefix and suffix flags into one row state. If both are eNone, the result is
-    ''' eNone. If one is eOriginal and the other is eNone, the result is eOriginal. In every other
-    ''' case the prefix flag wins. The setter writes both flags so they stay in step.
+    ''' Merges the prefix and suffix flags into one row state. If both are NotRegistered, the
+    ''' result is NotRegistered. If one is Registered and the other is NotRegistered, the result is
+    ''' Registered. In every other case the prefix flag wins. The setter writes both flags so they stay in step.
     ''' </summary>
     Private Property EditFlagData(ByVal intIndex As Integer) As CEnumDefine.EEditFlag
         Get
@@ -72,12 +71,12 @@ Public Class MfpPrefixSuffixSetting
             datum1 = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(intIndex).EditFlag
             Dim datum2 As CEnumDefine.EEditFlag
             datum2 = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(intIndex).EditFlag
-            If datum1 = CEnumDefine.EEditFlag.eNone And datum2 = CEnumDefine.EEditFlag.eNone Then
-                Return CEnumDefine.EEditFlag.eNone
-            ElseIf datum1 = CEnumDefine.EEditFlag.eOriginal And datum2 = CEnumDefine.EEditFlag.eNone Then
-                Return CEnumDefine.EEditFlag.eOriginal
-            ElseIf datum1 = CEnumDefine.EEditFlag.eNone And datum2 = CEnumDefine.EEditFlag.eOriginal Then
-                Return CEnumDefine.EEditFlag.eOriginal
+            If datum1 = CEnumDefine.EEditFlag.NotRegistered And datum2 = CEnumDefine.EEditFlag.NotRegistered Then
+                Return CEnumDefine.EEditFlag.NotRegistered
+            ElseIf datum1 = CEnumDefine.EEditFlag.Registered And datum2 = CEnumDefine.EEditFlag.NotRegistered Then
+                Return CEnumDefine.EEditFlag.Registered
+            ElseIf datum1 = CEnumDefine.EEditFlag.NotRegistered And datum2 = CEnumDefine.EEditFlag.Registered Then
+                Return CEnumDefine.EEditFlag.Registered
             Else
                 Return datum1
 
@@ -90,14 +89,14 @@ Public Class MfpPrefixSuffixSetting
     End Property
     Private ReadOnly Property OriginalEditFlagData(ByVal intIndex As Integer) As CEnumDefine.EEditFlag
         Get
-            ' Reads DeviceDataB02 rather than DeviceData. Any flag other than eNone on either side
-            ' counts as eOriginal.
+            ' Reads DeviceDataB02 rather than DeviceData. Any flag other than NotRegistered on either
+            ' side counts as Registered.
             Dim scanINfo As CScan = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan
-            If (scanINfo.PrefixSettingList(intIndex).EditFlag = CEnumDefine.EEditFlag.eNone And scanINfo.SuffixSettingList(intIndex).EditFlag = CEnumDefine.EEditFlag.eNone) Then
+            If (scanINfo.PrefixSettingList(intIndex).EditFlag = CEnumDefine.EEditFlag.NotRegistered And scanINfo.SuffixSettingList(intIndex).EditFlag = CEnumDefine.EEditFlag.NotRegistered) Then
                 'Original Data = No Set
-                OriginalEditFlagData = CEnumDefine.EEditFlag.eNone
+                OriginalEditFlagData = CEnumDefine.EEditFlag.NotRegistered
             Else
-                OriginalEditFlagData = CEnumDefine.EEditFlag.eOriginal
+                OriginalEditFlagData = CEnumDefine.EEditFlag.Registered
             End If
             scanINfo = Nothing
         End Get
@@ -176,7 +175,7 @@ Public Class MfpPrefixSuffixSetting
                 Dim default_str As String = (lngIndex + 1 ).ToString.PadLeft(2, "0")
                 ' ConvertPrefSufSettNoToInt returns -1 when no default is set, so no row matches.
                 If ConvertPrefSufSettNoToInt() = lngIndex Then
-                    If Me.EditFlagData(lngIndex).Equals(CEnumDefine.EEditFlag.eOriginal) Or Me.EditFlagData(lngIndex).Equals(CEnumDefine.EEditFlag.eNew) Or Me.EditFlagData(lngIndex).Equals(CEnumDefine.EEditFlag.eedit) Then
+                    If Me.EditFlagData(lngIndex).Equals(CEnumDefine.EEditFlag.Registered) Or Me.EditFlagData(lngIndex).Equals(CEnumDefine.EEditFlag.Appended) Or Me.EditFlagData(lngIndex).Equals(CEnumDefine.EEditFlag.Modified) Then
                         Return default_str & "*"
                     End If
                 End If
@@ -194,15 +193,12 @@ Public Class MfpPrefixSuffixSetting
 
         Dim ImgIdx As Integer = IMAGE_INDEX_NO_ENTRY
         Select Case Me.EditFlagData(lngIndex)
-            Case CEnumDefine.EEditFlag.eNone
+            Case CEnumDefine.EEditFlag.NotRegistered
                 'ないときは何もしない。
                 ImgIdx = IMAGE_INDEX_NO_ENTRY
-            Case CEnumDefine.EEditFlag.eDelete
+            Case CEnumDefine.EEditFlag.Deleted
                 '削除予定なので×をつける。
                 ImgIdx = IMAGE_INDEX_DELETE
-            ' A row in the eOriginalNew state shows the same icon as an empty row.
-            Case CEnumDefine.EEditFlag.eOriginalNew
-                ImgIdx = IMAGE_INDEX_NO_ENTRY
             Case Else
                 ''レジストされているのでレジスト状態を表す「・」をつける。
                 ImgIdx = IMAGE_INDEX_REGISTED
@@ -273,6 +269,15 @@ Public Class MfpPrefixSuffixSetting
         End With
     End Sub
 
+    ''' <summary>
+    ''' Shows each row's state (its edit status, number and icon) from the data.
+    ''' </summary>
+    Private Sub setListViewItemStatus()
+        For Each objListViewItem As ListViewItem In lstData.Items
+            DispListViewItem(objListViewItem)
+        Next
+    End Sub
+
     Public Sub SetButtonsEnabled()
         'Address用に中を書き換え
         Select Case lstData.SelectedItems.Count
@@ -290,7 +295,7 @@ Public Class MfpPrefixSuffixSetting
                 Select Case Me.EditFlagData(intItemIndex)
                     ' Rows that are empty or already marked for deletion cannot be deleted or made
                     ' the default.
-                    Case CEnumDefine.EEditFlag.eDelete, CEnumDefine.EEditFlag.eNone
+                    Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.NotRegistered
                         ''削除中ならDeleteボタンはDisable
                         SetEnabledDeleteButton(False)
                         SetEnabledDefaultButton(False)
@@ -359,15 +364,13 @@ Public Class MfpPrefixSuffixSetting
             For lstIdx As Integer = 0 To Me.lstData.SelectedItems.Count - 1 Step 1
                 lngDataIndex = Me.lstData.SelectedItems(lstIdx).Tag
                 Select Case Me.EditFlagData(lngDataIndex)
-                    ' Entries that exist in the original data are only marked eDelete. Entries
-                    ' added in this session go straight back to eNone. Rows already in eNone or
-                    ' eDelete keep their flag.
-                    Case CEnumDefine.EEditFlag.eedit, CEnumDefine.EEditFlag.eOriginal
-                        Me.EditFlagData(lngDataIndex) = CEnumDefine.EEditFlag.eDelete
-                    Case CEnumDefine.EEditFlag.eNew
-                        Me.EditFlagData(lngDataIndex) = CEnumDefine.EEditFlag.eNone
-                    Case CEnumDefine.EEditFlag.eOriginalNew, CEnumDefine.EEditFlag.eOriginalDelete
-                        Me.EditFlagData(lngDataIndex) = CEnumDefine.EEditFlag.eNone
+                    ' Entries that exist in the original data are only marked Deleted. Entries
+                    ' added in this session go straight back to NotRegistered. Rows already in
+                    ' NotRegistered or Deleted keep their flag.
+                    Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
+                        Me.EditFlagData(lngDataIndex) = CEnumDefine.EEditFlag.Deleted
+                    Case CEnumDefine.EEditFlag.Appended
+                        Me.EditFlagData(lngDataIndex) = CEnumDefine.EEditFlag.NotRegistered
                 End Select
                 ' The prefix and suffix are blanked whatever the previous state was.
                 Me.PrefixData(lngDataIndex) = ""
@@ -400,10 +403,10 @@ Public Class MfpPrefixSuffixSetting
             .OriginalScan = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.Copy
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' The new flag is based on the original state, not the current one. A row marked
-                ' eDelete therefore becomes eedit, eNew or its original state again.
+                ' Deleted therefore becomes Modified, Appended or its original state again.
                 Dim currentEditFlag As CEnumDefine.EEditFlag = Me.OriginalEditFlagData(lngDataIndex)
                 ' If the values entered equal DeviceDataB02's, the row returns to its original
-                ' state. If they differ, eOriginal becomes eedit and eNone becomes eNew. Both
+                ' state. If they differ, Registered becomes Modified and NotRegistered becomes Appended. Both
                 ' comparisons are always evaluated because And does not short-circuit.
                 If .EditScan.PrefixSettingList(lngDataIndex).Equals(m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(lngDataIndex)) And _
                 .EditScan.SuffixSettingList(lngDataIndex).Equals(m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(lngDataIndex)) Then
@@ -412,10 +415,10 @@ Public Class MfpPrefixSuffixSetting
                 Else
                     'データを編集している場合
                     Select Case currentEditFlag
-                        Case CEnumDefine.EEditFlag.eOriginal
-                            Me.EditFlagData(lngDataIndex) = CEnumDefine.EEditFlag.eedit
-                        Case CEnumDefine.EEditFlag.eNone
-                            Me.EditFlagData(lngDataIndex) = CEnumDefine.EEditFlag.eNew
+                        Case CEnumDefine.EEditFlag.Registered
+                            Me.EditFlagData(lngDataIndex) = CEnumDefine.EEditFlag.Modified
+                        Case CEnumDefine.EEditFlag.NotRegistered
+                            Me.EditFlagData(lngDataIndex) = CEnumDefine.EEditFlag.Appended
                     End Select
                 End If
                 Me.PrefixData(lngDataIndex) = .EditScan.PrefixSettingList(lngDataIndex).Prefix
@@ -439,8 +442,8 @@ Public Class MfpPrefixSuffixSetting
             ' Uses the row position as the data index and checks only the prefix flag.
             Dim idx As Integer = Me.lstData.SelectedItems(i).Index
             With Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(idx)
-                If (.EditFlag = CEnumDefine.EEditFlag.eedit Or .EditFlag = CEnumDefine.EEditFlag.eOriginalNew Or _
-                .EditFlag = CEnumDefine.EEditFlag.eOriginal Or .EditFlag = CEnumDefine.EEditFlag.eNew) Then
+                If (.EditFlag = CEnumDefine.EEditFlag.Modified Or _
+                .EditFlag = CEnumDefine.EEditFlag.Registered Or .EditFlag = CEnumDefine.EEditFlag.Appended) Then
                     Return True
                 End If
             End With
