@@ -249,4 +249,58 @@ Public Class Plugin037Tests
         Assert.Equal("lab@example.com", key.SendConfiguration.AddressInfo.EmailMode.ToInfo)
     End Sub
 
+    <Fact>
+    Public Sub TitleEditedOnThePageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim titleView As Form = ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AddressTitleType, "MfpTitleSetting")
+        Dim titles As ListView = Find(Of ListView)(titleView, "lstTitle")
+        Assert.Equal("Scan from the office", titles.Items(0).SubItems(2).Text)
+        titles.Items(0).Selected = True
+        Assert.Equal({"FSubjectEdit"}, Answering(Sub() Find(Of Button)(titleView, "btnEdit_AcsD").PerformClick(),
+                                                 Sub(dialog) Find(Of GUI.UserComponent.PsaInputText)(dialog, "txtMailInfo").Text = "Scan from the lab"))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal("Scan from the lab", reopened.TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(0).SubjectTitle)
+    End Sub
+
+    <Fact>
+    Public Sub TextEditedOnThePageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim textView As Form = ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AddressTextType, "MfpTextSetting")
+        Dim texts As ListView = Find(Of ListView)(textView, "lstTitle")
+        Assert.Equal("Please find the scan attached.", texts.Items(0).SubItems(2).Text)
+        ' The user picks the free second text (the page selects the first when it opens).
+        texts.SelectedItems.Clear()
+        texts.Items(1).Selected = True
+        Assert.Equal({"FContentEdit"}, Answering(Sub() Find(Of Button)(textView, "btnEdit_AcsD").PerformClick(),
+                                                 Sub(dialog) Find(Of GUI.UserComponent.PsaInputText)(dialog, "txtMailInfo").Text = "Sent from the lab."))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"Please find the scan attached.", "Sent from the lab."}, reopened.TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Cast(Of DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting.Permanent.Parameter.CContentSetting).Select(Function(c) c.Content))
+    End Sub
+
+    <Fact>
+    Public Sub PrefixAndSuffixEditedOnThePageAreWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim pairView As Form = ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AddressPrefixSuffixType, "MfpPrefixSuffixSetting")
+        Dim pairs As ListView = Find(Of ListView)(pairView, "lstData")
+        ' The user picks the free second pair and gives it a prefix and a suffix.
+        pairs.SelectedItems.Clear()
+        pairs.Items(1).Selected = True
+        Assert.Equal({"FSingleEdit"}, Answering(Sub() Find(Of Button)(pairView, "btnEdit_AcsD").PerformClick(),
+                                                Sub(dialog)
+                                                    Find(Of TextBox)(dialog, "txtPrefix").Text = "9"
+                                                    Find(Of TextBox)(dialog, "txtSuffix").Text = "*"
+                                                End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        With reopened.TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan
+            Assert.Equal({"0", "9"}, .PrefixSettingList.Cast(Of DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting.Permanent.Parameter.CPrefixSetting).Select(Function(p) p.Prefix))
+            Assert.Equal({"#", "*"}, .SuffixSettingList.Cast(Of DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting.Permanent.Parameter.CSuffixSetting).Select(Function(p) p.Suffix))
+        End With
+    End Sub
+
 End Class

@@ -1,7 +1,7 @@
 Namespace Define
     ''' <summary>
     ''' The definitions the title, text and page-name editors read besides those of 173's
-    ''' Validater (plug-ins 171, 172, 173, 174, 176 and 035 compile this file): like those, they hold no rule until the device's schemas are read.
+    ''' Validater (plug-ins 171, 172, 173, 174, 176, 035 and 037 compile this file): like those, they hold no rule until the device's schemas are read.
     ''' </summary>
     Partial Public Class Validater
         Public Shared ReadOnly Property DefDevicePermanentSetting_Scan() As New Objects.DevicePermanentSetting.CScan

@@ -232,7 +232,10 @@ Namespace GUI.Main
                      CMitaLioTypes.FunctionTreeNodeType.AddressRootType, _
                      CMitaLioTypes.FunctionTreeNodeType.AddressSpeedDialType, _
                      CMitaLioTypes.FunctionTreeNodeType.AddressGroupType, _
-                     CMitaLioTypes.FunctionTreeNodeType.AddressProgramType
+                     CMitaLioTypes.FunctionTreeNodeType.AddressProgramType, _
+                     CMitaLioTypes.FunctionTreeNodeType.AddressTitleType, _
+                     CMitaLioTypes.FunctionTreeNodeType.AddressTextType, _
+                     CMitaLioTypes.FunctionTreeNodeType.AddressPrefixSuffixType
                     Return True
             End Select
             Return False
@@ -256,6 +259,12 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
                 Case CMitaLioTypes.FunctionTreeNodeType.AddressProgramType
                     Return New MdiChild.AddressSetting.MfpProgramKeySetting(info, device, m_ParameterInfo)
+                Case CMitaLioTypes.FunctionTreeNodeType.AddressTitleType
+                    Return New MdiChild.AddressSetting.MfpTitleSetting(info, device, m_ParameterInfo)
+                Case CMitaLioTypes.FunctionTreeNodeType.AddressTextType
+                    Return New MdiChild.AddressSetting.MfpTextSetting(info, device, m_ParameterInfo)
+                Case CMitaLioTypes.FunctionTreeNodeType.AddressPrefixSuffixType
+                    Return New MdiChild.AddressSetting.MfpPrefixSuffixSetting(info, device, m_ParameterInfo)
             End Select
             Return Nothing
         End Function

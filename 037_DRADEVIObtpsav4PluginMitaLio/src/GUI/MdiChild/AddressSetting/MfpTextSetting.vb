@@ -551,6 +551,15 @@ Public Class MfpTextSetting
     End Sub
 
     ''' <summary>
+    ''' Shows each row's state (its edit status, number and icon) from the data.
+    ''' </summary>
+    Private Sub setListViewItemStatus()
+        For Each objListViewItem As ListViewItem In lstTitle.Items
+            DispListViewItem(objListViewItem)
+        Next
+    End Sub
+
+    ''' <summary>
     ''' intIndex のものを取得します
     ''' </summary>
     ''' <param name="intIndex"></param>

@@ -127,9 +127,9 @@ Partial Public Class MfpTitleSetting
         Dim intImageIndex As Integer = IMAGE_INDEX_NO_ENTRY
         Dim bFlg As Boolean = True
         With objSubjectSetting
-            If .EditFlag = Device.Common.CEnumDefine.EEditFlag.限定禁止 Then
+            If .EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                 intImageIndex = IMAGE_INDEX_NO_ENTRY
-            ElseIf .EditFlag = Device.Common.CEnumDefine.EEditFlag.削除 Then
+            ElseIf .EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
                 intImageIndex = IMAGE_INDEX_DELETE
             Else
                 ' When IsEntry is False the first case matches and the image stays at the
@@ -558,6 +558,15 @@ Partial Public Class MfpTitleSetting
         ' ツリーの設定
         Me.m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False)
 
+    End Sub
+
+    ''' <summary>
+    ''' Shows each row's state (its edit status, number and icon) from the data.
+    ''' </summary>
+    Private Sub setListViewItemStatus()
+        For Each objListViewItem As ListViewItem In lstTitle.Items
+            DispListViewItem(objListViewItem)
+        Next
     End Sub
 
     Private Function GetOriginalInfo(ByVal intIndex As Integer) As CSubjectSetting
