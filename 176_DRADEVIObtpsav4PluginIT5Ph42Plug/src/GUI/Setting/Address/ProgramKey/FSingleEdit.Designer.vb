@@ -414,7 +414,7 @@ Partial Class FSingleEdit
         HelpProvider1.SetHelpKeyword(Me, "/data/ABU2_addressPEdit.html")
         Me.Name = "FSingleEdit"
         HelpProvider1.SetShowHelp(Me, True)
-        Me.Text = "FSingleEdit"
+        Me.Text = "Program key"
         Me.pnlButtons_No.ResumeLayout(False)
         Me.pnlHeader.ResumeLayout(False)
         Me.pnlHeader.PerformLayout()

@@ -110,7 +110,7 @@ Partial Class FWeeklyTimerList
         Me.hlpSelect.SetHelpKeyword(Me, "/data/PSDA_Template.html")
         Me.Name = "FList"
         Me.hlpSelect.SetShowHelp(Me, True)
-        Me.Text = "FList"
+        Me.Text = "Weekly timer templates"
         Me.pnlButtons.ResumeLayout(False)
         Me.ResumeLayout(False)
 

@@ -145,7 +145,7 @@ Namespace GUI.Setting.Authentication.Track.Template
             Me.hlpSelectAuthMode.SetHelpKeyword(Me, "/data/PSDA_Template.html")
             Me.Name = "FList"
             Me.hlpSelectAuthMode.SetShowHelp(Me, True)
-            Me.Text = "FList"
+            Me.Text = "Account track templates"
             Me.Panel1.ResumeLayout(False)
             Me.ResumeLayout(False)
 

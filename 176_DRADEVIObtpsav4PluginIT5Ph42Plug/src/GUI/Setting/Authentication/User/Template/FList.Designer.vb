@@ -142,7 +142,7 @@ Partial Class FList
         Me.hlpSelectAuthMode.SetHelpKeyword(Me, "/data/PSDA_Template.html")
         Me.Name = "FList"
         Me.hlpSelectAuthMode.SetShowHelp(Me, True)
-        Me.Text = "FList"
+        Me.Text = "User templates"
         Me.pnlButtons.ResumeLayout(False)
         Me.ResumeLayout(False)
 
