@@ -243,6 +243,59 @@ Public Class Plugin035Tests
     End Sub
 
     <Fact>
+    Public Sub TitleEditedOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim page As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AddressTitleType, "MfpTitleSetting")
+        Dim list As ListView = Find(Of ListView)(page, "lstTitle")
+        Assert.Equal("Scan from office", list.Items(0).SubItems(2).Text)
+        list.SelectedItems.Clear()
+        list.Items(1).Selected = True
+        Assert.Equal({"FSubjectEdit"}, Answering(Sub() Find(Of Button)(page, "btnEdit_AcsD").PerformClick(),
+                                                 Sub(dialog) Find(Of GUI.UserComponent.PsaInputText)(dialog, "txtMailInfo").Text = "Scan from lab"))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        With reopened.TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(1)
+            Assert.Equal("Scan from lab", .SubjectTitle)
+            Assert.True(.IsEntry)
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub PrefixAndSuffixEditedOnTheirPageAreWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim page As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AddressPrefixSuffixType, "MfpPrefixSuffixSetting")
+        Dim list As ListView = Find(Of ListView)(page, "lstData")
+        list.SelectedItems.Clear()
+        list.Items(0).Selected = True
+        Assert.Equal({"FSingleEdit"}, Answering(Sub() Find(Of Button)(page, "btnEdit_AcsD").PerformClick(),
+                                                Sub(dialog)
+                                                    Find(Of TextBox)(dialog, "txtPrefix").Text = "9"
+                                                    Find(Of TextBox)(dialog, "txtSuffix").Text = "*"
+                                                End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        With reopened.TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan
+            Assert.Equal("9", .PrefixSettingList(0).Prefix)
+            Assert.Equal("*", .SuffixSettingList(0).Suffix)
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub PageNameEditedOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim page As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AddressPageName, "MfpPageNameSetting")
+        Find(Of ListView)(page, "lstTitle").Items(0).Selected = True
+        Assert.Equal({"FPageNameEdit"}, Answering(Sub() Find(Of Button)(page, "btnEdit_AcsD").PerformClick(),
+                                                  Sub(dialog) Find(Of GUI.UserComponent.PsaInputText)(dialog, "txtPageName").Text = "Scans"))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal("Scans", reopened.TargetDevice.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(0).Name)
+    End Sub
+
+    <Fact>
     Public Sub LocalFileExportedFromTheWindowSavedAndOpenedAgainGivesTheSameData()
         Dim plugin As CDenebRENNEVOPh10Plugin = NewPlugin()
         Dim view As FDeviceView = Open(plugin)

@@ -23,6 +23,11 @@ Namespace Utility
             Return objSuffixSettingCollection.IsError
         End Function
 
+        ''' <summary>The list's columns again, as the page shows them (the list is cleared, rows too).</summary>
+        Public Shared Sub ResetListColumns(ByVal objListColumnCollection As CListView.CListColumnCollection, ByVal lstView As ListView)
+            CSubjectContent.ResetListColumns(objListColumnCollection, lstView)
+        End Sub
+
         ''' <summary>The list's columns: status, number, prefix and suffix.</summary>
         Public Shared Function CreateListColumns() As CListView.CListColumnCollection
             Dim objListColumnCollection As New CListView.CListColumnCollection

@@ -439,7 +439,7 @@ Namespace Utility
                     ' then holds only the pages added before it.
                     ProgramPageName.Index = docxmlPage.SelectSingleNode("//Index/text()").Value
                     ' A missing Name, including an empty Name element with no text node, marks the
-                    ' page for deletion with a blank name. IsEntry keeps the value SetDefault gave
+                    ' page empty (NotRegistered) with a blank name. IsEntry keeps the value SetDefault gave
                     ' it.
                     If docxmlPage.SelectSingleNode("//Name/text()") IsNot Nothing Then
                         ProgramPageName.Name = docxmlPage.SelectSingleNode("//Name/text()").Value
@@ -447,7 +447,7 @@ Namespace Utility
                         ProgramPageName.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                     Else
                         ProgramPageName.Name = ""
-                        ProgramPageName.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                        ProgramPageName.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     End If
                     ProgramPageNameInf.ProgramPageNameList.Add(ProgramPageName)
                     i = i + 1

@@ -31,6 +31,7 @@ Namespace GUI.Main
         Friend WithEvents mnuEditCopy As New ToolStripMenuItem
         Friend WithEvents mnuEditPaste As New ToolStripMenuItem
         Friend WithEvents mnuEditSearch As New ToolStripMenuItem
+        Friend WithEvents mnuEditSetDefault As New ToolStripMenuItem
         Friend WithEvents mnuListColumnSetting As New ToolStripMenuItem
 
         Friend pnlLeft As New Panel With {.Name = "pnlLeft", .Dock = DockStyle.Left, .Width = 220}
@@ -95,6 +96,7 @@ Namespace GUI.Main
             AddMenu(mnuEdit, mnuEditCopy, "GUI.Main.FDeviceView.MenuItem_1_4")                        ' Copy
             AddMenu(mnuEdit, mnuEditPaste, "GUI.Main.FDeviceView.MenuItem_1_5")                       ' Paste
             AddMenu(mnuEdit, mnuEditSearch, "GUI.Main.FDeviceView.MenuItem_1_7")                      ' Search
+            AddMenu(mnuEdit, mnuEditSetDefault, "GUI.Main.FDeviceView.MenuItem_1_8")                  ' Set as default
             mnuEdit.DropDownItems.Add(New ToolStripSeparator)
             AddMenu(mnuEdit, mnuListColumnSetting, "GUI.Main.FDeviceView.MenuItem_1_9")               ' List columns
             ' Each edit item presses the button of the selected page that does the same.
@@ -104,6 +106,7 @@ Namespace GUI.Main
             mnuEditCopy.Tag = "btnCopy_Acs"
             mnuEditPaste.Tag = "btnPaste_Acs"
             mnuEditSearch.Tag = "btnFind_AcsD"
+            mnuEditSetDefault.Tag = "btnDefaultSetting_Acs"
             mnuListColumnSetting.Tag = "btnListColumnSetting_AcsD"
 
             lblSelectFunction_Acs.Text = CResource.GetResource("GUI.Main.FDeviceView.pnlMain.pnlLeft.lblSelectFunction_Acs", "", "") ' Select a function
@@ -181,7 +184,7 @@ Namespace GUI.Main
                     tvwFunction.Nodes.Add(node)
                     parent = node
                 ElseIf parent IsNot Nothing Then
-                    parent.Nodes.Add(node)
+                    FamilyRoot(nodeType, parent).Nodes.Add(node)
                 End If
             Next
             ' Roots without a child that has a window are dropped from the tree; CParameterInfo
@@ -196,9 +199,27 @@ Namespace GUI.Main
             If tvwFunction.Nodes.Count > 0 Then tvwFunction.SelectedNode = tvwFunction.Nodes(0)
         End Sub
 
+        ''' <summary>
+        ''' The root a function's node stands under: its family's (address book, auth, device
+        ''' information) on its network (the VLAN roots end in VLAN), where the array lists the node
+        ''' after another family's root (the page names, ...); else the root before it.
+        ''' </summary>
+        Private Function FamilyRoot(ByVal nodeType As NodeType, ByVal parent As TreeNode) As TreeNode
+            Dim name As String = nodeType.ToString()
+            For Each family As String In {"Address", "Auth", "DeviceInfo"}
+                If name.StartsWith(family.Replace("Info", "")) Then
+                    Dim rootName As String = family & "RootType" & If(name.EndsWith("VLAN"), "VLAN", "")
+                    Dim index As Integer = Array.FindIndex(m_ParameterInfo.FunctionValueArray, Function(t) t.ToString() = rootName)
+                    If index >= 0 AndAlso m_ParameterInfo.FunctionNodeArray(index) IsNot Nothing Then Return m_ParameterInfo.FunctionNodeArray(index)
+                End If
+            Next
+            Return parent
+        End Function
+
         Private Shared Function HasView(ByVal nodeType As NodeType) As Boolean
             Select Case nodeType
-                Case NodeType.DeviceSystemType, NodeType.DeviceCounterType, NodeType.BoxList, NodeType.AddressSpeedDialType, NodeType.AddressProgramType, NodeType.AuthUserType, NodeType.AuthAccountType
+                Case NodeType.DeviceSystemType, NodeType.DeviceCounterType, NodeType.BoxList, NodeType.AddressSpeedDialType, NodeType.AddressProgramType, NodeType.AuthUserType, NodeType.AuthAccountType, _
+                     NodeType.AddressTitleType, NodeType.AddressPrefixSuffixType, NodeType.AddressPageName
                     Return True
             End Select
             Return False
@@ -218,6 +239,12 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpAbbrSetting(info, device, m_ParameterInfo)
                 Case NodeType.AddressProgramType
                     Return New MdiChild.AddressSetting.MfpProgramKeySetting(info, device, m_ParameterInfo)
+                Case NodeType.AddressTitleType
+                    Return New MdiChild.AddressSetting.MfpTitleSetting(info, device, m_ParameterInfo)
+                Case NodeType.AddressPrefixSuffixType
+                    Return New MdiChild.AddressSetting.MfpPrefixSuffixSetting(info, device, m_ParameterInfo)
+                Case NodeType.AddressPageName
+                    Return New MdiChild.AddressSetting.MfpPageNameSetting(info, device, m_ParameterInfo)
                 Case NodeType.AuthUserType
                     Return New MdiChild.AuthSetting.MfpUserSetting(info, device, m_ParameterInfo)
                 Case NodeType.AuthAccountType
@@ -407,7 +434,7 @@ Namespace GUI.Main
             LoadDevice()
         End Sub
 
-        Private Sub EditMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditAdd.Click, mnuEditModify.Click, mnuEditRemove.Click, mnuEditCopy.Click, mnuEditPaste.Click, mnuEditSearch.Click, mnuListColumnSetting.Click
+        Private Sub EditMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditAdd.Click, mnuEditModify.Click, mnuEditRemove.Click, mnuEditCopy.Click, mnuEditPaste.Click, mnuEditSearch.Click, mnuEditSetDefault.Click, mnuListColumnSetting.Click
             If tvwFunction.SelectedNode Is Nothing Then Return
             Dim view As AbstractMfpView = m_Views(Array.IndexOf(m_ParameterInfo.FunctionValueArray, tvwFunction.SelectedNode.Tag))
             If view Is Nothing Then Return

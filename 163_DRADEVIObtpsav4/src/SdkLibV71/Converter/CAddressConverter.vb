@@ -17,14 +17,15 @@ Namespace SdkLibV71.Converter
 
             '件名設定
             For i = 0 To dest.SubjectSettingList.Count - 1
-                ' Subject and content entries follow IsEntry: True keeps them as eDefault, False
-                ' marks them eDelete. Empty lists are left untouched.
+                ' Subject and content entries follow IsEntry: True marks them Registered, False
+                ' NotRegistered (an empty slot, not a pending deletion). Empty lists are left
+                ' untouched.
                 If dest.SubjectSettingList(i).IsEntry Then
                     '新規
                     dest.SubjectSettingList(i).EditFlag = CEnumDefine.EEditFlag.Registered
                 Else
                     '削除
-                    dest.SubjectSettingList(i).EditFlag = CEnumDefine.EEditFlag.Deleted
+                    dest.SubjectSettingList(i).EditFlag = CEnumDefine.EEditFlag.NotRegistered
                 End If
             Next
 
@@ -35,7 +36,7 @@ Namespace SdkLibV71.Converter
                     dest.ContentSettingList(i).EditFlag = CEnumDefine.EEditFlag.Registered
                 Else
                     '削除
-                    dest.ContentSettingList(i).EditFlag = CEnumDefine.EEditFlag.Deleted
+                    dest.ContentSettingList(i).EditFlag = CEnumDefine.EEditFlag.NotRegistered
                 End If
             Next
 
@@ -43,11 +44,11 @@ Namespace SdkLibV71.Converter
             For i = 0 To dest.PrefixSettingList.Count - 1
 
                 ' In VB, = Nothing on a String is also True for an empty string, so Equals is
-                ' reached only for non-empty text. Whitespace-only text is kept as eDefault.
+                ' reached only for non-empty text. Whitespace-only text is kept as Registered.
                 ' Suffixes follow the same rule.
                 If (dest.PrefixSettingList(i).Prefix = Nothing OrElse dest.PrefixSettingList(i).Prefix.Equals(String.Empty)) Then
                     '削除
-                    dest.PrefixSettingList(i).EditFlag = CEnumDefine.EEditFlag.Deleted
+                    dest.PrefixSettingList(i).EditFlag = CEnumDefine.EEditFlag.NotRegistered
                 Else
                     '新規・更新
                     dest.PrefixSettingList(i).EditFlag = CEnumDefine.EEditFlag.Registered
@@ -59,7 +60,7 @@ Namespace SdkLibV71.Converter
 
                 If (dest.SuffixSettingList(i).Suffix = Nothing OrElse dest.SuffixSettingList(i).Suffix.Equals(String.Empty)) Then
                     '削除
-                    dest.SuffixSettingList(i).EditFlag = CEnumDefine.EEditFlag.Deleted
+                    dest.SuffixSettingList(i).EditFlag = CEnumDefine.EEditFlag.NotRegistered
                 Else
                     '新規・更新
                     dest.SuffixSettingList(i).EditFlag = CEnumDefine.EEditFlag.Registered

@@ -114,12 +114,12 @@ Public Class MfpPageNameSetting
         With objPageNameSetting
             '編集状態
             Select Case .EditFlag
-                ' A removed page shows the delete image. A RemoveAdd page shows the no-entry image
-                ' whatever IsEntry says.
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Remove
+                ' A removed page shows the delete image. A NotRegistered page shows the no-entry
+                ' image whatever IsEntry says.
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
                     imageIndex = IMAGE_INDEX_DELETE
 
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.RemoveAdd
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     imageIndex = IMAGE_INDEX_NO_ENTRY
 
                 Case Else
@@ -357,14 +357,12 @@ Public Class MfpPageNameSetting
 
             ' 状態が追加モードなら削除モードに変更
             Select Case sObject.EditFlag
-                ' Add and AddModify become Remove. Modify, EditWithoutRes and EditForAdd become
-                ' RemoveAdd. Any other flag is kept.
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.AddModify
-                    sObject.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Remove
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modify
-                    sObject.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.RemoveAdd
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EditWithoutRes, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EditForAdd
-                    sObject.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.RemoveAdd
+                ' Modified and Registered become Deleted. Appended becomes NotRegistered. Any other
+                ' flag is kept.
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                    sObject.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
+                    sObject.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             End Select
             ' The page values are reset whatever its edit flag was.
             sObject.SetDefault(False)
@@ -407,8 +405,8 @@ Public Class MfpPageNameSetting
             Dim sEditFlag As DataObjectV71.Device.Common.CEnumDefine.EEditFlag = GetOriginalInfo(intEditIndex).EditFlag
 
             ' If the name is set back to the reference value, the reference flag is restored.
-            ' Otherwise AddModify becomes Add, RemoveAdd becomes Modify, and any other flag is
-            ' kept.
+            ' Otherwise Registered becomes Modified, NotRegistered becomes Appended, and any
+            ' other flag is kept.
             If sEditContext.EditPageName(intEditIndex).Name.Equals(GetOriginalInfo(intEditIndex).Name) Then
                 editObject.EditFlag = sEditFlag
 
@@ -416,11 +414,11 @@ Public Class MfpPageNameSetting
                 ' 追加モード
                 ' 削除モード
                 Select Case sEditFlag
-                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.AddModify
-                        editObject.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add
+                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                        editObject.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.RemoveAdd
-                        editObject.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modify
+                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                        editObject.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                 End Select
             End If
             editObject.Name = sEditContext.EditPageName(intEditIndex).Name

@@ -89,8 +89,9 @@ Public Class MfpPrefixSuffixSetting
 	End Property
 
 	''' <summary>
-	''' Merges the prefix and suffix flags into one row state. Both NoEntry gives NoEntry, NoChange
-	''' paired with NoEntry gives NoChange, and otherwise the prefix flag decides. The setter writes
+	''' Merges the prefix and suffix flags into one row state. Both NotRegistered gives
+	''' NotRegistered, Registered paired with NotRegistered gives Registered, and otherwise the prefix
+	''' flag decides. The setter writes
 	''' both lists so they stay in step.
 	''' </summary>
 	Private Property EditFlagData(ByVal intIndex As Integer) As EEditFlag
@@ -98,13 +99,13 @@ Public Class MfpPrefixSuffixSetting
 			Dim prefixEditFlagData As EEditFlag = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(intIndex).EditFlag
 			Dim suffixEditFlagData As EEditFlag = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(intIndex).EditFlag
 
-			If prefixEditFlagData = EEditFlag.NoEntry And suffixEditFlagData = EEditFlag.NoEntry Then
-				Return EEditFlag.NoEntry
-			ElseIf prefixEditFlagData = EEditFlag.NoChange And suffixEditFlagData = EEditFlag.NoEntry Then
+			If prefixEditFlagData = EEditFlag.NotRegistered And suffixEditFlagData = EEditFlag.NotRegistered Then
+				Return EEditFlag.NotRegistered
+			ElseIf prefixEditFlagData = EEditFlag.Registered And suffixEditFlagData = EEditFlag.NotRegistered Then
 
-				Return EEditFlag.NoChange
-			ElseIf prefixEditFlagData = EEditFlag.NoEntry And suffixEditFlagData = EEditFlag.NoChange Then
-				Return EEditFlag.NoChange
+				Return EEditFlag.Registered
+			ElseIf prefixEditFlagData = EEditFlag.NotRegistered And suffixEditFlagData = EEditFlag.Registered Then
+				Return EEditFlag.Registered
 			Else
 				Return prefixEditFlagData
 			End If
@@ -117,15 +118,15 @@ Public Class MfpPrefixSuffixSetting
 	End Property
 
 	''' <summary>
-	''' Baseline state read from DeviceDataB02. Only NoEntry or NoChange can come back from here.
+	''' Baseline state read from DeviceDataB02. Only NotRegistered or Registered can come back from here.
 	''' </summary>
 	Private ReadOnly Property OriginalEditFlagData(ByVal intIndex As Integer) As EEditFlag
 		Get
 			With Me.m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan
-				If .PrefixSettingList(intIndex).EditFlag = EEditFlag.NoEntry And .SuffixSettingList(intIndex).EditFlag = EEditFlag.NoEntry Then
-					Return EEditFlag.NoEntry
+				If .PrefixSettingList(intIndex).EditFlag = EEditFlag.NotRegistered And .SuffixSettingList(intIndex).EditFlag = EEditFlag.NotRegistered Then
+					Return EEditFlag.NotRegistered
 				Else
-					Return EEditFlag.NoChange
+					Return EEditFlag.Registered
 				End If
 			End With
 		End Get
@@ -198,8 +199,8 @@ Public Class MfpPrefixSuffixSetting
 				' The default marker is read from the cached number, not from the device data, so
 				' both must be updated together.
 				If Me.ConvertPrefSufSettNoToInt() = intIndex Then
-					If EditFlagData(intIndex).Equals(EEditFlag.NoChange) _
-							Or EditFlagData(intIndex).Equals(EEditFlag.AddNew) _
+					If EditFlagData(intIndex).Equals(EEditFlag.Registered) _
+							Or EditFlagData(intIndex).Equals(EEditFlag.Appended) _
 							Or EditFlagData(intIndex).Equals(EEditFlag.Modified) Then
 						Return no & "*"
 					End If
@@ -222,13 +223,13 @@ Public Class MfpPrefixSuffixSetting
 		Dim intImageIndex As Integer = IMAGE_INDEX_NO_ENTRY
 
 		Select Case Me.EditFlagData(intIndex)
-			Case EEditFlag.NoEntry
+			Case EEditFlag.NotRegistered
 				intImageIndex = IMAGE_INDEX_NO_ENTRY
 			Case EEditFlag.Deleted
 				intImageIndex = IMAGE_INDEX_DELETE
-			' AddModified shows the same image as NoEntry; Deleted gets its own image and every
+			' AddEdited shows the same image as NotRegistered; Deleted gets its own image and every
 			' other state the registered image.
-			Case EEditFlag.AddModified
+			Case EEditFlag.AddEdited
 				intImageIndex = IMAGE_INDEX_NO_ENTRY
 			Case Else
 				intImageIndex = IMAGE_INDEX_REGISTED
@@ -346,7 +347,7 @@ Public Class MfpPrefixSuffixSetting
 
 				Select Case Me.EditFlagData(intSelectedIndex)
 
-					Case EEditFlag.Deleted, EEditFlag.NoEntry
+					Case EEditFlag.Deleted, EEditFlag.NotRegistered
 
 						' 消去済み or No Entry の場合
 						Me.SetEnabledDeleteButton(False)
@@ -435,8 +436,8 @@ Public Class MfpPrefixSuffixSetting
 
 	Private Sub btnDelete_Acs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete_Acs.Click
 
-		' Modified and NoChange become Deleted; AddNew, AddModified and AddDeleted become NoEntry;
-		' Deleted and NoEntry keep their flag. The text is cleared in every case.
+		' Modified and Registered become Deleted; Appended, AddEdited and NewDelete become
+		' NotRegistered; Deleted and NotRegistered keep their flag. The text is cleared in every case.
 		If Me.myMessageBox.ShowYesNoMsg("Message_DeleteAddressItem") = DialogResult.Yes Then
 			Dim intTagIndex As Integer
 			Dim intListViewSelectedIndex As Integer
@@ -445,12 +446,12 @@ Public Class MfpPrefixSuffixSetting
 				intTagIndex = lstData.SelectedItems(intListViewSelectedIndex).Tag
 
 				Select Case EditFlagData(intTagIndex)
-					Case EEditFlag.Modified, EEditFlag.NoChange
+					Case EEditFlag.Modified, EEditFlag.Registered
 						EditFlagData(intTagIndex) = EEditFlag.Deleted
-					Case EEditFlag.AddNew
-						EditFlagData(intTagIndex) = EEditFlag.NoEntry
-					Case EEditFlag.AddModified, EEditFlag.AddDeleted
-						EditFlagData(intTagIndex) = EEditFlag.NoEntry
+					Case EEditFlag.Appended
+						EditFlagData(intTagIndex) = EEditFlag.NotRegistered
+					Case EEditFlag.AddEdited, EEditFlag.NewDelete
+						EditFlagData(intTagIndex) = EEditFlag.NotRegistered
 				End Select
 				PrefixData(intTagIndex) = ""
 				SuffixData(intTagIndex) = ""
@@ -497,14 +498,15 @@ Public Class MfpPrefixSuffixSetting
 					And (.EditScan.SuffixSettingList(intEditIndex).Equals(Me.m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(intEditIndex))) Then
 					Me.EditFlagData(intEditIndex) = oldEditFlag
 				Else
-					' A NoChange baseline becomes Modified and a NoEntry baseline becomes AddNew.
+					' A Registered baseline becomes Modified and a NotRegistered baseline becomes
+					' Appended.
 					' The old row flag is ignored, so an entry deleted and then edited ends up
 					' Modified.
 					Select Case oldEditFlag
-						Case EEditFlag.NoChange
+						Case EEditFlag.Registered
 							Me.EditFlagData(intEditIndex) = EEditFlag.Modified
-						Case EEditFlag.NoEntry
-							Me.EditFlagData(intEditIndex) = EEditFlag.AddNew
+						Case EEditFlag.NotRegistered
+							Me.EditFlagData(intEditIndex) = EEditFlag.Appended
 					End Select
 				End If
 				PrefixData(intEditIndex) = .EditScan.PrefixSettingList(intEditIndex).Prefix
@@ -531,9 +533,9 @@ Public Class MfpPrefixSuffixSetting
 			listViewIndex = Me.lstData.SelectedItems(i).Index
 			With Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(listViewIndex)
 				If .EditFlag = EEditFlag.Modified _
-					Or .EditFlag = EEditFlag.AddModified _
-					Or .EditFlag = EEditFlag.NoChange _
-					Or .EditFlag = EEditFlag.AddNew Then
+					Or .EditFlag = EEditFlag.AddEdited _
+					Or .EditFlag = EEditFlag.Registered _
+					Or .EditFlag = EEditFlag.Appended Then
 
 					Return True
 				End If
@@ -644,6 +646,16 @@ Public Class MfpPrefixSuffixSetting
 	End Function
 
 #End Region
+
+	''' <summary>
+	''' Draws each row's state again (its edit state and the default mark), after the default
+	''' changed.
+	''' </summary>
+	Private Sub setListViewItemStatus()
+		For Each objListViewItem As ListViewItem In Me.lstData.Items
+			Me.DispListViewItem(objListViewItem)
+		Next
+	End Sub
 
 End Class
 End Namespace

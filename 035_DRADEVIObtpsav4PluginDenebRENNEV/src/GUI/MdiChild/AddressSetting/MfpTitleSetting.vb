@@ -83,9 +83,9 @@ Partial Public Class MfpTitleSetting
             ' Deletion flags win over IsEntry, so a deleted row shows the delete image even if it
             ' is registered.
             Select Case .EditFlag
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.DELETE
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return IMAGE_INDEX_DELETE
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.UnregDelete
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     Return IMAGE_INDEX_NO_ENTRY
             End Select
             If .IsEntry Then
@@ -165,7 +165,7 @@ Partial Public Class MfpTitleSetting
     ''' <summary>
     ''' The default property lets Me(i) read and write SubjectSettingList directly.
     ''' </summary>
-    Default Private Property GetObject(ByVal intObjectIndex As Integer) As DataObjectV71.Device.AdminSetting.Permanent.Parameter.CSubjectSetting
+    Default Friend Property GetObject(ByVal intObjectIndex As Integer) As DataObjectV71.Device.AdminSetting.Permanent.Parameter.CSubjectSetting
         Get
             Return m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(intObjectIndex)
         End Get
@@ -292,15 +292,13 @@ Partial Public Class MfpTitleSetting
             Dim i As Integer
             For i = 0 To lstTitle.SelectedItems.Count - 1
                 With SelectedObject(i)
-                    ' NoEdit and EDIT become DELETE. ADD, UnregNoEdit and UnregEdit become
-                    ' UnregDelete. Rows that are already deleted keep their flag.
+                    ' Registered and Modified become Deleted. Appended becomes NotRegistered. Rows
+                    ' that are already deleted or empty keep their flag.
                     Select Case .EditFlag
-                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NoEdit, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EDIT
-                            .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.DELETE
-                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ADD
-                            .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.UnregDelete
-                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.UnregNoEdit, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.UnregEdit
-                            .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.UnregDelete
+                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
+                            .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
+                            .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     End Select
                     .SetDefault(False)
                     DispListViewItem(lstTitle.SelectedItems.Item(i))
@@ -360,17 +358,17 @@ Partial Public Class MfpTitleSetting
         If f.ShowDialog() = DialogResult.OK Then
             With Me(editIdx)
                 ' If the title is back to its original value, the original flag is restored.
-                ' Otherwise NoEdit becomes EDIT and UnregDelete becomes ADD, and every other flag
+                ' Otherwise Registered becomes Modified and NotRegistered becomes Appended, and every other flag
                 ' is left as it is.
                 Dim oriInfo As DataObjectV71.Device.Common.CEnumDefine.EEditFlag = GetOriginalInfo(editIdx).EditFlag
                 If f.EditScan.SubjectSettingList(editIdx).SubjectTitle.Equals(GetOriginalInfo(editIdx).SubjectTitle) Then
                     .EditFlag = oriInfo
                 Else
                     Select Case oriInfo
-                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                            .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EDIT
-                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.UnregDelete
-                            .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ADD
+                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                            .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                            .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                     End Select
                 End If
                 .SubjectTitle = f.EditScan.SubjectSettingList(editIdx).SubjectTitle
@@ -401,5 +399,16 @@ Partial Public Class MfpTitleSetting
         Return False
     End Function
 #End Region
+
+    ''' <summary>
+    ''' Draws each row's state again (its edit state and the default mark), after the default
+    ''' changed.
+    ''' </summary>
+    Private Sub setListViewItemStatus()
+        For Each objListViewItem As ListViewItem In Me.lstTitle.Items
+            Me.DispListViewItem(objListViewItem)
+        Next
+    End Sub
+
 End Class
 End Namespace
