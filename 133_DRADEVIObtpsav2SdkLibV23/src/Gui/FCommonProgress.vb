@@ -19,11 +19,13 @@ Namespace Gui
 
         Public Sub New()
             Me.Name = "FCommonProgress"
+            Me.Text = "Communicating"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
             Me.ControlBox = False
             Me.StartPosition = FormStartPosition.CenterParent
             Me.ClientSize = New Drawing.Size(360, 110)
             lblDescription.Name = "lblDescription"
+            lblDescription.Text = "Communicating with the device. Please wait."
             lblDescription.SetBounds(12, 12, 336, 20)
             prgProgress.SetBounds(12, 38, 336, 20)
             btnCancel.Name = "btnCancel"

@@ -10,7 +10,11 @@ Namespace Gui
         Inherits Form
 
         Private m_DeviceManagementInfo As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
+        Private ReadOnly lblUserDescription As New Label With {.Text = "Enter the OpenAPI user name and password set on this device."}
         Private ReadOnly lblDeviceAddr As New Label
+        Private ReadOnly lblUserName As New Label With {.Text = "OpenAPI user name:"}
+        Private ReadOnly lblPassword As New Label With {.Text = "Password:"}
+        Private ReadOnly lblPasswordConfirm As New Label With {.Text = "Confirm password:"}
         Private ReadOnly txtOpenApiUserName As New TextBox
         Private ReadOnly txtOpenApiPassword As New TextBox
         Private ReadOnly txtOpenApiPasswordConfirm As New TextBox
@@ -20,31 +24,35 @@ Namespace Gui
 
         Public Sub New()
             Me.Name = "FCommunicationSetting"
-            Me.Text = "Communication settings"
+            Me.Text = "Communication Settings"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
             Me.StartPosition = FormStartPosition.CenterParent
-            Me.ClientSize = New Drawing.Size(320, 176)
+            Me.ClientSize = New Drawing.Size(360, 216)
+            lblUserDescription.SetBounds(12, 12, 336, 32)
             lblDeviceAddr.Name = "lblDeviceAddr"
-            lblDeviceAddr.SetBounds(12, 12, 296, 20)
+            lblDeviceAddr.SetBounds(12, 48, 336, 20)
+            lblUserName.SetBounds(12, 77, 140, 20)
             txtOpenApiUserName.Name = "txtOpenApiUserName"
-            txtOpenApiUserName.SetBounds(12, 38, 296, 20)
+            txtOpenApiUserName.SetBounds(158, 74, 190, 20)
+            lblPassword.SetBounds(12, 103, 140, 20)
             txtOpenApiPassword.Name = "txtOpenApiPassword"
             txtOpenApiPassword.UseSystemPasswordChar = True
-            txtOpenApiPassword.SetBounds(12, 64, 296, 20)
+            txtOpenApiPassword.SetBounds(158, 100, 190, 20)
+            lblPasswordConfirm.SetBounds(12, 129, 140, 20)
             txtOpenApiPasswordConfirm.Name = "txtOpenApiPasswordConfirm"
             txtOpenApiPasswordConfirm.UseSystemPasswordChar = True
-            txtOpenApiPasswordConfirm.SetBounds(12, 90, 296, 20)
+            txtOpenApiPasswordConfirm.SetBounds(158, 126, 190, 20)
             chkSavePassword.Name = "chkSavePassword"
-            chkSavePassword.Text = "Save"
-            chkSavePassword.SetBounds(12, 116, 200, 20)
+            chkSavePassword.Text = "Save the password"
+            chkSavePassword.SetBounds(12, 154, 336, 20)
             btnOK.Name = "btnOK"
             btnOK.Text = "OK"
-            btnOK.SetBounds(152, 144, 75, 25)
+            btnOK.SetBounds(192, 184, 75, 25)
             btnCancel.Name = "btnCancel"
             btnCancel.Text = "Cancel"
             btnCancel.DialogResult = DialogResult.Cancel
-            btnCancel.SetBounds(233, 144, 75, 25)
-            Me.Controls.AddRange(New Control() {lblDeviceAddr, txtOpenApiUserName, txtOpenApiPassword, txtOpenApiPasswordConfirm, chkSavePassword, btnOK, btnCancel})
+            btnCancel.SetBounds(273, 184, 75, 25)
+            Me.Controls.AddRange(New Control() {lblUserDescription, lblDeviceAddr, lblUserName, txtOpenApiUserName, lblPassword, txtOpenApiPassword, lblPasswordConfirm, txtOpenApiPasswordConfirm, chkSavePassword, btnOK, btnCancel})
             Me.AcceptButton = btnOK
             Me.CancelButton = btnCancel
         End Sub

@@ -7,6 +7,7 @@ Namespace Gui
     Public Class FSSLNone
         Inherits Form
 
+        Private ReadOnly lblDescription As New Label
         Private ReadOnly lblInfo As New Label
         Private ReadOnly btnOK As New Button
         Private ReadOnly btnCancel As New Button
@@ -18,20 +19,22 @@ Namespace Gui
 
         Public Sub New()
             Me.Name = "FSSLNone"
-            Me.Text = "SSL"
+            Me.Text = "Connection without SSL"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
             Me.StartPosition = FormStartPosition.CenterParent
-            Me.ClientSize = New Drawing.Size(360, 130)
-            lblInfo.SetBounds(12, 12, 336, 80)
+            Me.ClientSize = New Drawing.Size(360, 166)
+            lblDescription.Text = "SSL is not set on this device: its data are sent unencrypted. OK goes on without SSL, Cancel stops."
+            lblDescription.SetBounds(12, 12, 336, 32)
+            lblInfo.SetBounds(12, 48, 336, 80)
             btnOK.Name = "btnOK"
             btnOK.Text = "OK"
             btnOK.DialogResult = DialogResult.OK
-            btnOK.SetBounds(192, 98, 75, 25)
+            btnOK.SetBounds(192, 134, 75, 25)
             btnCancel.Name = "btnCancel"
             btnCancel.Text = "Cancel"
             btnCancel.DialogResult = DialogResult.Cancel
-            btnCancel.SetBounds(273, 98, 75, 25)
-            Me.Controls.AddRange(New Control() {lblInfo, btnOK, btnCancel})
+            btnCancel.SetBounds(273, 134, 75, 25)
+            Me.Controls.AddRange(New Control() {lblDescription, lblInfo, btnOK, btnCancel})
             Me.AcceptButton = btnOK
             Me.CancelButton = btnCancel
         End Sub

@@ -8,6 +8,7 @@ Namespace Gui
     Public Class FSSLWarning
         Inherits Form
 
+        Private ReadOnly lblWarning As New Label
         Private ReadOnly lblInfo As New Label
         Private ReadOnly btnYes As New Button
         Private ReadOnly btnNo As New Button
@@ -22,20 +23,22 @@ Namespace Gui
 
         Public Sub New()
             Me.Name = "FSSLWarning"
-            Me.Text = "SSL"
+            Me.Text = "SSL Certificate"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
             Me.StartPosition = FormStartPosition.CenterParent
-            Me.ClientSize = New Drawing.Size(400, 200)
-            lblInfo.SetBounds(12, 12, 376, 140)
+            Me.ClientSize = New Drawing.Size(400, 236)
+            lblWarning.Text = "The device's SSL certificate could not be verified. Trust it and connect?"
+            lblWarning.SetBounds(12, 12, 376, 32)
+            lblInfo.SetBounds(12, 48, 376, 140)
             btnYes.Name = "btnYes"
             btnYes.Text = "Yes"
             btnYes.DialogResult = DialogResult.Yes
-            btnYes.SetBounds(232, 164, 75, 25)
+            btnYes.SetBounds(232, 200, 75, 25)
             btnNo.Name = "btnNo"
             btnNo.Text = "No"
             btnNo.DialogResult = DialogResult.No
-            btnNo.SetBounds(313, 164, 75, 25)
-            Me.Controls.AddRange(New Control() {lblInfo, btnYes, btnNo})
+            btnNo.SetBounds(313, 200, 75, 25)
+            Me.Controls.AddRange(New Control() {lblWarning, lblInfo, btnYes, btnNo})
             Me.CancelButton = btnNo
         End Sub
 

@@ -19,7 +19,10 @@ Namespace SdkLibV34.Gui
         Inherits Form
 
         Private m_DeviceManagementInfo As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
+        Private ReadOnly lblDescription As New Label With {.Name = "lblDescription"}
         Private ReadOnly lblDeviceAddr As New Label
+        Private ReadOnly lblAdminPassword As New Label With {.Name = "lblAdminPassword_Acs"}
+        Private ReadOnly lblAdminPasswordConf As New Label With {.Name = "lblAdminPasswordConf_Acs"}
         Private ReadOnly txtPassword As New TextBox
         Private ReadOnly txtPasswordConfirm As New TextBox
         Private ReadOnly chkSave As New CheckBox
@@ -31,26 +34,29 @@ Namespace SdkLibV34.Gui
             Me.Text = "Administrator password"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
             Me.StartPosition = FormStartPosition.CenterParent
-            Me.ClientSize = New Drawing.Size(320, 150)
+            Me.ClientSize = New Drawing.Size(360, 190)
+            lblDescription.SetBounds(12, 12, 336, 32)
             lblDeviceAddr.Name = "lblDeviceAddr"
-            lblDeviceAddr.SetBounds(12, 12, 296, 20)
+            lblDeviceAddr.SetBounds(12, 48, 336, 20)
+            lblAdminPassword.SetBounds(12, 77, 140, 20)
             txtPassword.Name = "txtPassword"
             txtPassword.UseSystemPasswordChar = True
-            txtPassword.SetBounds(12, 38, 296, 20)
+            txtPassword.SetBounds(158, 74, 190, 20)
+            lblAdminPasswordConf.SetBounds(12, 103, 140, 20)
             txtPasswordConfirm.Name = "txtPasswordConfirm"
             txtPasswordConfirm.UseSystemPasswordChar = True
-            txtPasswordConfirm.SetBounds(12, 64, 296, 20)
+            txtPasswordConfirm.SetBounds(158, 100, 190, 20)
             chkSave.Name = "chkSave"
-            chkSave.Text = "Save"
-            chkSave.SetBounds(12, 90, 200, 20)
+            chkSave.Text = "Save the password"
+            chkSave.SetBounds(12, 128, 336, 20)
             btnOK.Name = "btnOK"
             btnOK.Text = "OK"
-            btnOK.SetBounds(152, 118, 75, 25)
+            btnOK.SetBounds(192, 158, 75, 25)
             btnCancel.Name = "btnCancel"
             btnCancel.Text = "Cancel"
             btnCancel.DialogResult = DialogResult.Cancel
-            btnCancel.SetBounds(233, 118, 75, 25)
-            Me.Controls.AddRange(New Control() {lblDeviceAddr, txtPassword, txtPasswordConfirm, chkSave, btnOK, btnCancel})
+            btnCancel.SetBounds(273, 158, 75, 25)
+            Me.Controls.AddRange(New Control() {lblDescription, lblDeviceAddr, lblAdminPassword, txtPassword, lblAdminPasswordConf, txtPasswordConfirm, chkSave, btnOK, btnCancel})
             Me.AcceptButton = btnOK
             Me.CancelButton = btnCancel
             Logger.CResourceUtility.SetFormText(Me)

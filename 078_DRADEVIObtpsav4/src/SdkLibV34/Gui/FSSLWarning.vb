@@ -18,6 +18,7 @@ Namespace SdkLibV34.Gui
     Public Class FSSLWarning
         Inherits Form
 
+        Private ReadOnly lblWarning As New Label
         Private ReadOnly lblInfo As New Label
         Private ReadOnly btnYes As New Button
         Private ReadOnly btnNo As New Button
@@ -35,17 +36,19 @@ Namespace SdkLibV34.Gui
             Me.Text = "SSL"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
             Me.StartPosition = FormStartPosition.CenterParent
-            Me.ClientSize = New Drawing.Size(400, 200)
-            lblInfo.SetBounds(12, 12, 376, 140)
+            Me.ClientSize = New Drawing.Size(400, 236)
+            lblWarning.Name = "lblWarning"
+            lblWarning.SetBounds(12, 12, 376, 32)
+            lblInfo.SetBounds(12, 48, 376, 140)
             btnYes.Name = "btnYes"
             btnYes.Text = "Yes"
             btnYes.DialogResult = DialogResult.Yes
-            btnYes.SetBounds(232, 164, 75, 25)
+            btnYes.SetBounds(232, 200, 75, 25)
             btnNo.Name = "btnNo"
             btnNo.Text = "No"
             btnNo.DialogResult = DialogResult.No
-            btnNo.SetBounds(313, 164, 75, 25)
-            Me.Controls.AddRange(New Control() {lblInfo, btnYes, btnNo})
+            btnNo.SetBounds(313, 200, 75, 25)
+            Me.Controls.AddRange(New Control() {lblWarning, lblInfo, btnYes, btnNo})
             Me.CancelButton = btnNo
             Logger.CResourceUtility.SetFormText(Me)
         End Sub
