@@ -24,6 +24,7 @@ Namespace SdkLibV55.Gui
 
         Public Sub New()
             Dim layout As New DialogLayout(Me)
+            layout.AddText("lblDescription", 36)
             lblRegistNameValue = layout.AddInfo("lblRegistName")
             lblDeviceAddrValue = layout.AddInfo("lblDeviceAddr")
             lblModelValue = layout.AddInfo("lblModel")

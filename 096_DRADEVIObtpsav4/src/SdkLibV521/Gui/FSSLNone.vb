@@ -15,6 +15,7 @@ Namespace SdkLibV521.Gui
 
         Public Sub New()
             Dim layout As New DialogLayout(Me)
+            layout.AddText("lblDescription", 36)
             lblRegistNameValue = layout.AddInfo("lblRegistName")
             lblDeviceAddrValue = layout.AddInfo("lblDeviceAddr")
             lblModelValue = layout.AddInfo("lblModel")
