@@ -539,4 +539,31 @@ Public Class Plugin176Tests
         Assert.Equal("Scans", reopened.TargetDevice.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(0).Name)
     End Sub
 
+    <Fact>
+    Public Sub ServerGroupEditedOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim page As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AuthServerGroupInfo, "MfpServerGroupInfo")
+        Dim list As ListView = Find(Of ListView)(page, "lstServerGroupInfo")
+        Assert.Equal("Head office", list.Items(0).SubItems(2).Text)
+        list.SelectedItems.Clear()
+        list.Items(1).Selected = True
+        Assert.Equal({"FEditServerGroup"}, Answering(Sub() Find(Of Button)(page, "btnEdit_AcsD").PerformClick(),
+                                                     Sub(dialog)
+                                                         Find(Of TextBox)(dialog, "txtServerGroupName").Text = "Branch"
+                                                         Find(Of ComboBox)(dialog, "cmbServerSelect1").SelectedItem = "1"
+                                                         Find(Of RadioButton)(dialog, "rdoRoundRobinDisable").Checked = True
+                                                     End Sub))
+        list.SelectedItems.Clear()
+        list.Items(0).Selected = True
+        Answering(Sub() Find(Of Button)(page, "btnEdit_AcsD").PerformClick(),
+                  Sub(dialog) Find(Of TextBox)(dialog, "txtServerGroupName").Text = "Main office")
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Dim groups As List(Of DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.Parameter.CServerGroupInfo) = reopened.TargetDevice.DeviceData.Authentication.AuthSetting.ServerGroupSetting.ServerGroupInfoList.Cast(Of DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.Parameter.CServerGroupInfo).ToList()
+        Assert.Equal({"Main office", "Branch"}, groups.Select(Function(g) g.ServerGroupName))
+        Assert.True(groups.All(Function(g) g.IsEntry() AndAlso g.ServerSelect1 = "1"))
+        Assert.Equal("RoundRobinDisable", groups(1).ServerGroupConnectSetting)
+    End Sub
+
 End Class

@@ -84,10 +84,10 @@ Namespace Utility
                 End If
             Next
 
-            ' Groups being modified or deleted lose their first server selection and are no longer
+            ' Groups being deleted or left empty lose their first server selection and are no longer
             ' marked for entry.
             For Each workServerGroupInfo As DataObjectV613.Device.UserAuth.Parameter.CServerGroupInfo In serverGroupSetting.ServerGroupInfoList
-                If workServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified Or workServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                If workServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted Or workServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                     workServerGroupInfo.ServerSelect1 = Nothing
                     workServerGroupInfo.IsEntryInfo = False
                 End If

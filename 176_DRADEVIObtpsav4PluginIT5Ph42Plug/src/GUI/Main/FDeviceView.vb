@@ -238,7 +238,7 @@ Namespace GUI.Main
                      NodeType.AuthAccountType, NodeType.AuthUserType, _
                      NodeType.AddressRootType, NodeType.AddressSpeedDialType, NodeType.AddressGroupType, NodeType.AddressProgramType, _
                      NodeType.AddressTitleType, NodeType.AddressTextType, NodeType.AddressPrefixSuffixType, NodeType.AddressPageName, _
-                     NodeType.AdminWeeklySettingType
+                     NodeType.AdminWeeklySettingType, NodeType.AuthServerGroupInfo
                     Return True
             End Select
             Return False
@@ -274,6 +274,8 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpPageNameSetting(info, device, m_ParameterInfo)
                 Case NodeType.AdminWeeklySettingType
                     Return New MdiChild.AdminSetting.PowerManage.MfpWeeklyTimerSetting(info, device, m_ParameterInfo)
+                Case NodeType.AuthServerGroupInfo
+                    Return New MdiChild.AuthSetting.MfpServerGroupInfo(info, device, m_ParameterInfo)
             End Select
             Return Nothing
         End Function

@@ -411,15 +411,12 @@ Partial Public Class MfpServerGroupInfo
 
                 With SelectedObject(intListIndex)
                     Select Case .EditFlag
-                        Case EEditFlag._a_Original, EEditFlag._d_EntryEdited
+                        Case EEditFlag.Modified, EEditFlag.Registered
                             'オリジナルまたはオリジナルを編集した場合は"削除"にする
-                            .EditFlag = EEditFlag._c_Dleted
-                        Case EEditFlag._b_NewEntry
+                            .EditFlag = EEditFlag.Deleted
+                        Case EEditFlag.Appended
                             ' 追加の場合は"データ無し"に戻す
-                            .EditFlag = EEditFlag._e_NewEntryDeleted
-                        Case EEditFlag._f_NewEntryDeletedEdited, EEditFlag._g_NewEntryEdited
-                            '追加後削除の場合は"データ無し"に戻す
-                            .EditFlag = EEditFlag._e_NewEntryDeleted
+                            .EditFlag = EEditFlag.NotRegistered
                     End Select
 
                     '##### 20081022 Add start #####
@@ -549,14 +546,14 @@ Partial Public Class MfpServerGroupInfo
             objServerGeoupInfo.EditFlag = intFlag
 
         Else
-            ' Only originals flagged _d_EntryEdited or _e_NewEntryDeleted are remapped. Any other
+            ' Only originals flagged Registered or NotRegistered are remapped. Any other
             ' flag keeps what the dialog set.
             Select Case intFlag
-                Case (EEditFlag._d_EntryEdited)
-                    objServerGeoupInfo.EditFlag = EEditFlag._a_Original
+                Case (EEditFlag.Registered)
+                    objServerGeoupInfo.EditFlag = EEditFlag.Modified
                     objServerGeoupInfo.IsEntryInfo = True
-                Case EEditFlag._e_NewEntryDeleted
-                    objServerGeoupInfo.EditFlag = EEditFlag._b_NewEntry
+                Case EEditFlag.NotRegistered
+                    objServerGeoupInfo.EditFlag = EEditFlag.Appended
                     objServerGeoupInfo.IsEntryInfo = True
                 Case Else
                     'ここは来ないはず
@@ -660,27 +657,27 @@ Partial Public Class MfpServerGroupInfo
             With objServerSetting
                 With .ServerGroupInfoList.Item(lineNo)
                     Select Case .EditFlag
-                        ' An _d_EntryEdited row turns _a_Original only when it is the old or new
+                        ' A Registered row turns Modified only when it is the old or new
                         ' default row and the default actually moved.
-                        Case EEditFlag._d_EntryEdited
+                        Case EEditFlag.Registered
                             If lineNo = newEditIndex Or lineNo = orginEditIndex Then
                                 If orginEditIndex <> newEditIndex Then
-                                    .EditFlag = EEditFlag._a_Original
+                                    .EditFlag = EEditFlag.Modified
                                 End If
                             End If
 
-                        ' An _a_Original row equal to its original becomes _d_EntryEdited. When
+                        ' A Modified row equal to its original becomes Registered. When
                         ' the default is unchanged this applies to any such row; otherwise only to
                         ' rows other than the old and new default.
-                        Case EEditFlag._a_Original
+                        Case EEditFlag.Modified
                             If newEditIndex = orginEditIndex Then
                                 If objServerSetting.ServerGroupInfoList.Item(lineNo).Equals(objOriginalServerSetting.ServerGroupInfoList.Item(lineNo)) Then
-                                    .EditFlag = EEditFlag._d_EntryEdited
+                                    .EditFlag = EEditFlag.Registered
                                 End If
                             Else
                                 If lineNo <> newEditIndex And lineNo <> orginEditIndex Then
                                     If objServerSetting.ServerGroupInfoList.Item(lineNo).Equals(objOriginalServerSetting.ServerGroupInfoList.Item(lineNo)) Then
-                                        .EditFlag = EEditFlag._d_EntryEdited
+                                        .EditFlag = EEditFlag.Registered
                                     End If
                                 End If
                             End If

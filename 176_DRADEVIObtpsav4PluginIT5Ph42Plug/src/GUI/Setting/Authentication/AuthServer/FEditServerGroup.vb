@@ -1,0 +1,70 @@
+' Written for plug-in 176, which holds the server-group page (MfpServerGroupInfo) but no part holds its editor: the
+' shortest form the page calls (its EditServerGroupInfo, shown as a dialog) and the list's columns show.
+Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+
+Namespace GUI.Setting.Authentication.AuthServer
+    ''' <summary>
+    ''' The editor of one server group: its name, its first and second authentication server (by
+    ''' number; "0" for no second one) and whether the device connects to them in turn. OK writes
+    ''' them into EditServerGroupInfo.
+    ''' </summary>
+    Public Class FEditServerGroup
+        Inherits Form
+
+        Friend ToolTip1 As New ToolTip
+        Friend lblServerGroupName_Acs As New Label With {.Name = "lblServerGroupName_Acs", .Text = "Name:", .Left = 12, .Top = 16, .Width = 110}
+        Friend txtServerGroupName As New TextBox With {.Name = "txtServerGroupName", .Left = 130, .Top = 12, .Width = 230}
+        Friend lblServerSelect1_Acs As New Label With {.Name = "lblServerSelect1_Acs", .Text = "Server 1:", .Left = 12, .Top = 48, .Width = 110}
+        Friend cmbServerSelect1 As New ComboBox With {.Name = "cmbServerSelect1", .Left = 130, .Top = 44, .Width = 100, .DropDownStyle = ComboBoxStyle.DropDownList}
+        Friend lblServerSelect2_Acs As New Label With {.Name = "lblServerSelect2_Acs", .Text = "Server 2:", .Left = 12, .Top = 80, .Width = 110}
+        Friend cmbServerSelect2 As New ComboBox With {.Name = "cmbServerSelect2", .Left = 130, .Top = 76, .Width = 100, .DropDownStyle = ComboBoxStyle.DropDownList}
+        Friend rdoRoundRobinEnable As New RadioButton With {.Name = "rdoRoundRobinEnable", .Text = "Round robin", .Left = 12, .Top = 110, .Width = 170}
+        Friend rdoRoundRobinDisable As New RadioButton With {.Name = "rdoRoundRobinDisable", .Text = "Fixed order", .Left = 190, .Top = 110, .Width = 170}
+        Friend WithEvents btnOK As New Button With {.Name = "btnOK", .Text = "OK", .Left = 176, .Top = 148, .Width = 88}
+        Friend btnCancel As New Button With {.Name = "btnCancel", .Text = "Cancel", .Left = 272, .Top = 148, .Width = 88, .DialogResult = DialogResult.Cancel}
+
+        Public Property EditServerGroupInfo() As CServerGroupInfo
+
+        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV613.CDevice)
+            Me.Name = "FEditServerGroup"
+            Me.Text = "Server group"
+            Me.FormBorderStyle = FormBorderStyle.FixedDialog
+            Me.ClientSize = New Drawing.Size(372, 184)
+            Me.Controls.AddRange(New Control() {lblServerGroupName_Acs, txtServerGroupName, lblServerSelect1_Acs, cmbServerSelect1, lblServerSelect2_Acs, cmbServerSelect2, rdoRoundRobinEnable, rdoRoundRobinDisable, btnOK, btnCancel})
+            Me.AcceptButton = btnOK
+            Me.CancelButton = btnCancel
+            CFormUtility.SetControlStyle(Me, ToolTip1)
+            ' The servers to choose from are the device's registered authentication servers.
+            cmbServerSelect2.Items.Add("0")
+            For Each objServer As CAuthenticationServerInfo In _DeviceInfo.DeviceData.Authentication.AuthSetting.ServerGroupSetting.AuthenticationServerInfoList
+                If objServer.IsEntry() Then
+                    cmbServerSelect1.Items.Add(objServer.Index)
+                    cmbServerSelect2.Items.Add(objServer.Index)
+                End If
+            Next
+        End Sub
+
+        Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+            MyBase.OnLoad(e)
+            With EditServerGroupInfo
+                txtServerGroupName.Text = .ServerGroupName
+                cmbServerSelect1.SelectedItem = .ServerSelect1
+                cmbServerSelect2.SelectedItem = .ServerSelect2
+                rdoRoundRobinEnable.Checked = .ServerGroupConnectSetting <> CServerGroupInfo.ServerGroupConnectSetting_RoundRobinDisable
+                rdoRoundRobinDisable.Checked = Not rdoRoundRobinEnable.Checked
+            End With
+        End Sub
+
+        Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
+            With EditServerGroupInfo
+                .ServerGroupName = txtServerGroupName.Text
+                If cmbServerSelect1.SelectedItem IsNot Nothing Then .ServerSelect1 = CStr(cmbServerSelect1.SelectedItem)
+                If cmbServerSelect2.SelectedItem IsNot Nothing Then .ServerSelect2 = CStr(cmbServerSelect2.SelectedItem)
+                .ServerGroupConnectSetting = If(rdoRoundRobinEnable.Checked, CServerGroupInfo.ServerGroupConnectSetting_RoundRobinEnable, CServerGroupInfo.ServerGroupConnectSetting_RoundRobinDisable)
+            End With
+            Me.DialogResult = DialogResult.OK
+        End Sub
+
+    End Class
+End Namespace
