@@ -279,7 +279,6 @@ Public Class Plugin001Tests
         Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
         Dim userNames As Func(Of FDeviceView, IEnumerable(Of String)) = Function(v) v.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Where(Function(u) u.AuthUserSetting.UserType = "User").Select(Function(u) u.AuthUserSetting.UserName).ToList()
         Assert.Equal({"alice", "robert"}, userNames(Open(NewPlugin())))
-
         ' The other window read the device before that change: its restore is refused and leaves the device as it is.
         Assert.Equal(Library.CResource.GetResource("Message_WriteError", "", ""), RestoreAuthSettings(other, backup))
         Assert.Equal({"alice", "robert"}, userNames(Open(NewPlugin())))
@@ -373,6 +372,24 @@ Public Class Plugin001Tests
 
         Dim scan = Open(NewPlugin()).TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan
         Assert.Equal({"9", "*"}, {scan.PrefixSettingList(0).Prefix, scan.SuffixSettingList(0).Suffix})
+    End Sub
+
+    <Fact>
+    Public Sub AuthServerEditedOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim serverView As Form = ShowFunction(view, CAmrPh10PluginTypes.FunctionTreeNodeType.AuthModeServerType, "MfpServerSetting")
+        Dim rows As ListView = Find(Of ListView)(serverView, "lstTitle")
+        rows.SelectedItems.Clear()
+        rows.Items(0).Selected = True
+        Assert.Equal({"FEditLDAP"}, Answering(Sub() Find(Of Button)(serverView, "btnEdit_AcsD").PerformClick(),
+                                              Sub(dialog)
+                                                  Find(Of TextBox)(dialog, "txtServerName").Text = "ldap2"
+                                                  Find(Of TextBox)(dialog, "txtServerAddress").Text = "ldap2.psa.test"
+                                              End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim server = Open(NewPlugin()).TargetDevice.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(0)
+        Assert.Equal({"ldap2", "ldap2.psa.test"}, {server.ServerName, server.LdapServerInfo.ServerAddress})
     End Sub
 
 End Class

@@ -32,7 +32,7 @@ Partial Class MfpServerSetting
     Friend WithEvents lstTitle As System.Windows.Forms.ListView
     Friend WithEvents pnlEnableSetting As System.Windows.Forms.Panel
     Friend WithEvents grpEnableSetting As System.Windows.Forms.GroupBox
-    Friend WithEvents clbFunctionPermission As GUI.MdiChild.AuthSetting.UserControl.UCtlCheckList
+    Friend WithEvents clbFunctionPermission As GUI.Setting.Authentication.UserControl.UCtlCheckList
     Friend WithEvents ctlIconList As GUI.Setting.Authentication.UserControl.UCtlIconListAuth
 
     'メモ: 以下のプロシージャは Windows フォーム デザイナーで必要です。
@@ -57,7 +57,7 @@ Partial Class MfpServerSetting
         Me.lstTitle = New System.Windows.Forms.ListView
         Me.pnlEnableSetting = New System.Windows.Forms.Panel
         Me.grpEnableSetting = New System.Windows.Forms.GroupBox
-        Me.clbFunctionPermission = New GUI.MdiChild.AuthSetting.UserControl.UCtlCheckList
+        Me.clbFunctionPermission = New GUI.Setting.Authentication.UserControl.UCtlCheckList
         Me.lblTextDefault = New System.Windows.Forms.Label
         Me.lblText = New System.Windows.Forms.Label
         Me.pnlButton.SuspendLayout()

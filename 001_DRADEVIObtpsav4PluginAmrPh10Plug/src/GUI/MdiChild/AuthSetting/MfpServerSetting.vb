@@ -489,18 +489,18 @@ Namespace GUI.MdiChild.AuthSetting
                     ' below, so each row is redrawn from its own entry.
                     objAuthenticationServerInfo = Me.SelectedObject(intSelectedIndex)
 
-                    ' No and SaveCompleted become DeleteAtOnce; Add, Modify and Delete become
-                    ' DeleteCancel. Other flags are left as they are. The default is checked and
+                    ' Modified and Registered become Deleted; Appended, OnError and OnErrorDuplicate become
+                    ' NotRegistered. Other flags are left as they are. The default is checked and
                     ' moved before SetDefault resets the entry.
                     Select Case objAuthenticationServerInfo.EditFlag
-                        Case EEditFlag.No, EEditFlag.SaveCompleted
-                            objAuthenticationServerInfo.EditFlag = EEditFlag.DeleteAtOnce
+                        Case EEditFlag.Modified, EEditFlag.Registered
+                            objAuthenticationServerInfo.EditFlag = EEditFlag.Deleted
 
-                        Case EEditFlag.Add
-                            objAuthenticationServerInfo.EditFlag = EEditFlag.DeleteCancel
+                        Case EEditFlag.Appended
+                            objAuthenticationServerInfo.EditFlag = EEditFlag.NotRegistered
 
-                        Case EEditFlag.Modify, EEditFlag.Delete
-                            objAuthenticationServerInfo.EditFlag = EEditFlag.DeleteCancel
+                        Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
+                            objAuthenticationServerInfo.EditFlag = EEditFlag.NotRegistered
 
                     End Select
                     '既定チェック
@@ -624,26 +624,26 @@ Namespace GUI.MdiChild.AuthSetting
                 For intIndex = 0 To .AuthenticationServerInfoList.Count - 1
                     With .AuthenticationServerInfoList.Item(intIndex)
                         Select Case .EditFlag
-                            ' Added entries keep Add whatever the default is.
-                            Case EEditFlag.Add
-                            Case EEditFlag.SaveCompleted
+                            ' Added entries keep Appended whatever the default is.
+                            Case EEditFlag.Appended
+                            Case EEditFlag.Registered
                                 '既定データならば
                                 If (intIndex = intCurrentIndex) Or (intIndex = intOriginalIndex) Then
-                                    .EditFlag = EEditFlag.No
+                                    .EditFlag = EEditFlag.Modified
                                 End If
-                            Case EEditFlag.No
-                                ' If the default is unchanged, an untouched No entry equal to the
-                                ' original goes back to SaveCompleted. If the default moved, the
+                            Case EEditFlag.Modified
+                                ' If the default is unchanged, an untouched Modified entry equal to the
+                                ' original goes back to Registered. If the default moved, the
                                 ' same applies except at the old and new default positions, which
-                                ' stay No.
+                                ' stay Modified.
                                 If intCurrentIndex = intOriginalIndex Then
                                     If objServerSetting.AuthenticationServerInfoList.Item(intIndex).Equals(objOriginalServerSetting.AuthenticationServerInfoList.Item(intIndex)) Then
-                                        .EditFlag = EEditFlag.SaveCompleted
+                                        .EditFlag = EEditFlag.Registered
                                     End If
                                 Else
                                     If (Not intIndex = intCurrentIndex) And (Not intIndex = intOriginalIndex) Then
                                         If objServerSetting.AuthenticationServerInfoList.Item(intIndex).Equals(objOriginalServerSetting.AuthenticationServerInfoList.Item(intIndex)) Then
-                                            .EditFlag = EEditFlag.SaveCompleted
+                                            .EditFlag = EEditFlag.Registered
                                         End If
                                     End If
                                 End If
@@ -673,11 +673,11 @@ Namespace GUI.MdiChild.AuthSetting
             '新規追加時
             Dim objWindow As Object
 
-            ' For an entry flagged DeleteAtOnce or DeleteCancel, a server type is chosen first,
+            ' For an entry flagged Deleted or NotRegistered, a server type is chosen first,
             ' preset to ActiveDirectory. On OK the type is stored and editing continues; on cancel
             ' the whole edit ends.
             Select Case Me.GetObject(intObjectIndex).EditFlag
-                Case EEditFlag.DeleteAtOnce, EEditFlag.DeleteCancel
+                Case EEditFlag.Deleted, EEditFlag.NotRegistered
                     Try
                         '開始位置として、Default にひょうじする
                         frmSelectMode.AuthServerType = "ActiveDirectory"
@@ -866,17 +866,17 @@ Namespace GUI.MdiChild.AuthSetting
             Dim intEditFlag As EEditFlag
 
             ' The flag is taken from the original entry, not from the edited one. An entry that
-            ' differs from the original moves from SaveCompleted to No, or from DeleteCancel to
-            ' Add; other flags stay as the dialog left them. An entry equal to the original gets
+            ' differs from the original moves from Registered to Modified, or from NotRegistered to
+            ' Appended; other flags stay as the dialog left them. An entry equal to the original gets
             ' the original flag back, so an edit undone by hand shows no change.
             intEditFlag = Me.GetOriginalInfo(intObjectIndex).EditFlag
             If Not objAuthenticationServerInfo.Equals(Me.GetOriginalInfo(intObjectIndex)) Then
                 '保存完了済みなら編集に使えるように、ステータスを「未設定」に戻す
                 Select Case intEditFlag
-                    Case EEditFlag.SaveCompleted
-                        objAuthenticationServerInfo.EditFlag = EEditFlag.No
-                    Case EEditFlag.DeleteCancel
-                        objAuthenticationServerInfo.EditFlag = EEditFlag.Add
+                    Case EEditFlag.Registered
+                        objAuthenticationServerInfo.EditFlag = EEditFlag.Modified
+                    Case EEditFlag.NotRegistered
+                        objAuthenticationServerInfo.EditFlag = EEditFlag.Appended
                 End Select
             Else
                 'オリジナルと同じ場合、フラグは元に戻す
