@@ -89,7 +89,7 @@ Public Class FunctionsMenuTests
 
     <Fact>
     Public Sub FunctionsMenuListsTheFunctionPluginsOfTheRuntimeFolder()
-        Assert.Equal({"BulkConfigFileSetting...", "BulkCopyPlus...", "BulkMaintenance - CAbbrMaintenanceWizard...", "BulkMaintenance - CTrackMaintenanceWizard...", "BulkMaintenance - CUserMaintenanceWizard...", "BulkRootCertificateSetting..."}, FunctionMenu().DropDownItems.Cast(Of ToolStripItem)().Select(Function(item) item.Text).OrderBy(Function(t) t))
+        Assert.Equal({"Bulk Account Track Maintenance...", "Bulk Address Book Maintenance...", "Bulk Configuration File Setting...", "Bulk Copy...", "Bulk Root Certificate Setting...", "Bulk User Maintenance..."}, FunctionMenu().DropDownItems.Cast(Of ToolStripItem)().Select(Function(item) item.Text).OrderBy(Function(t) t))
     End Sub
 
     <Fact>
@@ -98,7 +98,7 @@ Public Class FunctionsMenuTests
         Using driver As New WizardDriver
             Assert.Empty(RunConfigFileSetting(settings, driver))
             Assert.Equal({"SelectConfigFilePanel", "SelectSourceDevicePanel", "WriteConfigDataResult"}, driver.Pages)
-            Assert.Equal({"Success Label", "Success Label"}, driver.Results)
+            Assert.Equal({"Success", "Success"}, driver.Results)
         End Using
         For Each server As OpenApiDevice.DeviceServer In m_Servers
             Assert.Equal(settings, ReadSettings(server))
@@ -120,7 +120,7 @@ Public Class FunctionsMenuTests
             Assert.Equal("stand-in 0", skipped.RegisterName)
             Assert.Equal(CDeviceManagementInfo.EFaultStatus.DeviceLock, skipped.FaultStatus)
             Assert.Contains("stand-in 0", driver.Messages(0))
-            Assert.Equal({"Success Label"}, driver.Results)
+            Assert.Equal({"Success"}, driver.Results)
         End Using
         Assert.Null(ReadSettings(m_Servers(0)))
         Assert.Equal({1, 2, 3}, ReadSettings(m_Servers(1)))

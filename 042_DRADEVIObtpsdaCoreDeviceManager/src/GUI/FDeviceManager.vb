@@ -59,9 +59,7 @@ Namespace GUI
             Dim functionMenu As New ToolStripMenuItem("&Functions")
             For Each entry As Type In m_FunctionPlugins
                 Dim target As Type = entry
-                Dim label As String = entry.Namespace.Substring(CDevicePluginLoader.FUNCTION_PLUGIN_NAMESPACE.Length).Split("."c)(0)
-                If entry.Name <> "CWizardControl" Then label += " - " + entry.Name
-                functionMenu.DropDownItems.Add(label + "...", Nothing, Sub() RunFunction(target, m_DeviceListManager.DeviceList))
+                functionMenu.DropDownItems.Add(functionTitle(entry) + "...", Nothing, Sub() RunFunction(target, m_DeviceListManager.DeviceList))
             Next
             If functionMenu.DropDownItems.Count = 0 Then functionMenu.DropDownItems.Add("(none)").Enabled = False
             menu.Items.Add(functionMenu)
@@ -255,6 +253,17 @@ Namespace GUI
             Dim area As Rectangle = Screen.FromControl(form).WorkingArea
             form.Location = New Point(Math.Max(area.Left, Math.Min(form.Left, area.Right - form.Width)), Math.Max(area.Top, Math.Min(form.Top, area.Bottom - form.Height)))
         End Sub
+
+        ''' <summary>
+        ''' The title a function plugin's entry gives itself, the one its wizard's window (FWizardMain in the entry's
+        ''' namespace) shows: the plugin's resources (its My.Resources) hold it under the window's full name, as the
+        ''' plugins' resource utilities key a window's title.
+        ''' </summary>
+        Private Shared Function functionTitle(ByVal entry As Type) As String
+            Dim resources As Type = entry.Assembly.GetType(entry.Assembly.GetName().Name + ".My.Resources.Resources")
+            Dim manager As Resources.ResourceManager = CType(resources.GetProperty("ResourceManager", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing, Nothing), Resources.ResourceManager)
+            Return manager.GetString((entry.Namespace + ".FWizardMain").Replace("."c, "_"c))
+        End Function
 
         Private Function findPlugin(ByVal device As Bean) As AbstractDevicePlugin
             Return m_Plugins.Find(Function(p) p.GetType().FullName = device.GetValueAsString("PluginName"))

@@ -132,7 +132,7 @@ Public Class CGuiUtility
         Dim control As New v2.Library.GUI.ListViewLibrary.CListViewControl
         For Each name As String In columnNames
             Dim title As String = CResourceUtility.GetResourceMessage("Column_" & name)
-            control.ListViewColumnDefineCollection.Add(New v2.Library.GUI.ListViewLibrary.CListViewColumnDefine(name, If(String.IsNullOrEmpty(title), name, title), 100))
+            control.ListViewColumnDefineCollection.Add(New v2.Library.GUI.ListViewLibrary.CListViewColumnDefine(name, If(title.StartsWith("_"), name, title), 100))
         Next
         control.InitListView(listView)
         Return control

@@ -41,6 +41,8 @@ Namespace GUI
         End Sub
 
         Private Sub FWizardMain_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+            ' The window's title, keyed by its full name as 003's and 141's SetResource key theirs.
+            Me.Text = Library.CResourceUtility.GetResource(Me.GetType().FullName)
             m_CurrentPageIndex = 0
             loadPanel(m_CurrentPageIndex)
         End Sub

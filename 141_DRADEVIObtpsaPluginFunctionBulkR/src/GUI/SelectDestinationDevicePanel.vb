@@ -268,7 +268,7 @@ Partial Public Class SelectDestinationDevicePanel
     End Sub
 
     Private Sub initListView()
-        m_ListViewControl = CGuiUtility.InitListView(ltvDeviceList, "CertType", "Issuer", "Subject", "DateLimit", "RegistCount")
+        m_ListViewControl = CGuiUtility.InitListView(ltvDeviceList, "Status", "CertType", "Issuer", "Subject", "DateLimit", "RegistCount")
         AddHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
     End Sub
 

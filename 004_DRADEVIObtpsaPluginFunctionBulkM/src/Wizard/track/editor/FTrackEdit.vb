@@ -89,7 +89,7 @@ Namespace Wizard.track.editor
                 Return
             End If
             If key.Length > 0 AndAlso KeyList IsNot Nothing AndAlso KeyList.Contains(key) Then
-                showError("ValidateError_Duplicat")
+                showError("ValidateError_Duplicate")
                 Return
             End If
             For Each track As CTrackInfo In EditTrackList
