@@ -351,6 +351,28 @@ Public Class Plugin038Tests
     End Sub
 
     <Fact>
+    Public Sub PrefixAndSuffixEditedOnThePageAreWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim pairView As Form = ShowFunction(view, CGartaLiaTypes.FunctionTreeNodeType.AddressPrefixSuffixType, "MfpPrefixSuffixSetting")
+        Dim pairs As ListView = Find(Of ListView)(pairView, "lstData")
+        ' The user picks the free second pair and gives it a prefix and a suffix.
+        pairs.SelectedItems.Clear()
+        pairs.Items(1).Selected = True
+        Assert.Equal({"FSingleEdit"}, Answering(Sub() Find(Of Button)(pairView, "btnEdit_AcsD").PerformClick(),
+                                                Sub(dialog)
+                                                    Find(Of TextBox)(dialog, "txtPrefix").Text = "9"
+                                                    Find(Of TextBox)(dialog, "txtSuffix").Text = "*"
+                                                End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        With reopened.TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan
+            Assert.Equal({"0", "9"}, .PrefixSettingList.Cast(Of DRADEVIO.bt.psa.v4.DataObjectV42.Device.AdminSetting.Permanent.Parameter.CPrefixSetting).Select(Function(p) p.Prefix))
+            Assert.Equal({"#", "*"}, .SuffixSettingList.Cast(Of DRADEVIO.bt.psa.v4.DataObjectV42.Device.AdminSetting.Permanent.Parameter.CSuffixSetting).Select(Function(p) p.Suffix))
+        End With
+    End Sub
+
+    <Fact>
     Public Sub AFileThatIsNoCertificateIsRefusedByTheSMimeButton()
         ' The e-mail page of a program key, as the key's editor sets it up: no certificate yet.
         Dim page As New GUI.Setting.Address.UserControl.UCtlEmail

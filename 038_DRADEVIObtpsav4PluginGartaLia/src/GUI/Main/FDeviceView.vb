@@ -218,7 +218,8 @@ Namespace GUI.Main
                      CGartaLiaTypes.FunctionTreeNodeType.AddressRootType, _
                      CGartaLiaTypes.FunctionTreeNodeType.AddressSpeedDialType, _
                      CGartaLiaTypes.FunctionTreeNodeType.AddressGroupType, _
-                     CGartaLiaTypes.FunctionTreeNodeType.AddressProgramType
+                     CGartaLiaTypes.FunctionTreeNodeType.AddressProgramType, _
+                     CGartaLiaTypes.FunctionTreeNodeType.AddressPrefixSuffixType
                     Return True
             End Select
             Return False
@@ -242,6 +243,8 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
                 Case CGartaLiaTypes.FunctionTreeNodeType.AddressProgramType
                     Return New MdiChild.AddressSetting.MfpProgramKeySetting(info, device, m_ParameterInfo)
+                Case CGartaLiaTypes.FunctionTreeNodeType.AddressPrefixSuffixType
+                    Return New MdiChild.AddressSetting.MfpPrefixSuffixSetting(info, device, m_ParameterInfo)
             End Select
             Return Nothing
         End Function

@@ -12,7 +12,7 @@ Namespace GUI.MdiChild.AddressSetting
     ''' </summary>
     ''' <remarks></remarks>
     Public Class MfpPrefixSuffixSetting
-        Inherits GUI.AbstractMfpView
+        Inherits AbstractMfpView
 
 
 #Region " Member variables "
@@ -92,18 +92,18 @@ Namespace GUI.MdiChild.AddressSetting
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Default Private Property EditFlagData(ByVal intIndex As Integer) As EEditFlag
+        Private Property EditFlagData(ByVal intIndex As Integer) As EEditFlag
             Get
                 ' Combines the prefix and suffix flags of one slot into a single row state. Both
                 ' lists must hold at least intIndex + 1 entries.
                 Dim ePrefix As EEditFlag = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(intIndex).EditFlag
                 Dim eSuffix As EEditFlag = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(intIndex).EditFlag
-                ' A slot is empty only when both halves are NoEntry. If one half is UnEdited and
-                ' the other NoEntry, the slot counts as UnEdited. In every other case the prefix
+                ' A slot is empty only when both halves are NotRegistered. If one half is Registered and
+                ' the other NotRegistered, the slot counts as Registered. In every other case the prefix
                 ' flag decides.
-                If (ePrefix = EEditFlag.NoEntry And eSuffix = EEditFlag.NoEntry) Then Return EEditFlag.NoEntry
-                If (ePrefix = EEditFlag.UnEdited And eSuffix = EEditFlag.NoEntry) Then Return EEditFlag.UnEdited
-                If (ePrefix = EEditFlag.NoEntry And eSuffix = EEditFlag.UnEdited) Then Return EEditFlag.UnEdited
+                If (ePrefix = EEditFlag.NotRegistered And eSuffix = EEditFlag.NotRegistered) Then Return EEditFlag.NotRegistered
+                If (ePrefix = EEditFlag.Registered And eSuffix = EEditFlag.NotRegistered) Then Return EEditFlag.Registered
+                If (ePrefix = EEditFlag.NotRegistered And eSuffix = EEditFlag.Registered) Then Return EEditFlag.Registered
                 Return ePrefix
             End Get
             Set(ByVal value As EEditFlag)
@@ -125,9 +125,9 @@ Namespace GUI.MdiChild.AddressSetting
             Get
                 Dim oScan As Device.AdminSetting.Permanent.CScan = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan
                 ' Reads the backup in DeviceDataB02, not the live data. The result is only ever
-                ' NoEntry or UnEdited, which is all the edit handler's Select Case expects.
-                If (oScan.PrefixSettingList(intIndex).EditFlag = EEditFlag.NoEntry And oScan.SuffixSettingList(intIndex).EditFlag = EEditFlag.NoEntry) Then Return EEditFlag.NoEntry
-                Return EEditFlag.UnEdited
+                ' NotRegistered or Registered, which is all the edit handler's Select Case expects.
+                If (oScan.PrefixSettingList(intIndex).EditFlag = EEditFlag.NotRegistered And oScan.SuffixSettingList(intIndex).EditFlag = EEditFlag.NotRegistered) Then Return EEditFlag.NotRegistered
+                Return EEditFlag.Registered
             End Get
         End Property
 
@@ -230,15 +230,11 @@ Namespace GUI.MdiChild.AddressSetting
             Dim intImageIndex As Integer = 2
 
             Select Case EditFlagData(intIndex)
-                Case EEditFlag.NoEntry
+                Case EEditFlag.NotRegistered
                     intImageIndex = IMAGE_INDEX_NO_ENTRY
 
                 Case EEditFlag.Deleted
                     intImageIndex = IMAGE_INDEX_DELETE
-
-                Case EEditFlag.DeletedEdited
-                    ' A DeletedEdited slot uses the same icon as an empty slot.
-                    intImageIndex = IMAGE_INDEX_NO_ENTRY
 
                 Case Else
                     intImageIndex = IMAGE_INDEX_REGISTED
@@ -366,7 +362,7 @@ Namespace GUI.MdiChild.AddressSetting
                     Dim intIndex As Integer = CInt(lstData.SelectedItems(0).Tag)
                     ' A single Deleted or empty row has nothing left to delete.
                     Select Case EditFlagData(intIndex)
-                        Case EEditFlag.Deleted, EEditFlag.NoEntry
+                        Case EEditFlag.Deleted, EEditFlag.NotRegistered
                             SetEnabledDeleteButton(False)
                         Case Else
                             SetEnabledDeleteButton(True)
@@ -453,16 +449,13 @@ Namespace GUI.MdiChild.AddressSetting
 
                     Select Case EditFlagData(intDataIndex)
                         ' An entry that exists on the device is marked Deleted. An entry that was
-                        ' only added here (New, DeletedNew, DeletedEdited) goes straight back to
-                        ' NoEntry. Rows already Deleted or NoEntry keep their flag.
-                        Case EEditFlag.Edited, EEditFlag.UnEdited
+                        ' only added here (Appended) goes straight back to NotRegistered. Rows
+                        ' already Deleted or NotRegistered keep their flag.
+                        Case EEditFlag.Modified, EEditFlag.Registered
                             EditFlagData(intDataIndex) = EEditFlag.Deleted
 
-                        Case EEditFlag.New
-                            EditFlagData(intDataIndex) = EEditFlag.NoEntry
-
-                        Case EEditFlag.DeletedEdited, EEditFlag.DeletedNew
-                            EditFlagData(intDataIndex) = EEditFlag.NoEntry
+                        Case EEditFlag.Appended
+                            EditFlagData(intDataIndex) = EEditFlag.NotRegistered
 
                     End Select
 
@@ -508,13 +501,13 @@ Namespace GUI.MdiChild.AddressSetting
                         And .EditScan.SuffixSettingList(intIndex).Equals(m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(intIndex)) Then
                         Me.EditFlagData(intIndex) = eFlag
                     Else
-                        ' An existing slot becomes Edited and an empty one becomes New.
+                        ' An existing slot becomes Modified and an empty one becomes Appended.
                         ' OriginalEditFlagData returns nothing else, so no other case is needed.
                         Select Case eFlag
-                            Case EEditFlag.UnEdited
-                                Me.EditFlagData(intIndex) = EEditFlag.Edited
-                            Case EEditFlag.NoEntry
-                                Me.EditFlagData(intIndex) = EEditFlag.New
+                            Case EEditFlag.Registered
+                                Me.EditFlagData(intIndex) = EEditFlag.Modified
+                            Case EEditFlag.NotRegistered
+                                Me.EditFlagData(intIndex) = EEditFlag.Appended
                         End Select
                     End If
                     ' Live data is written only after OK, and only for this one slot, taken from
@@ -554,10 +547,9 @@ Namespace GUI.MdiChild.AddressSetting
 
                     ' With several rows selected, Delete is enabled if at least one of them can
                     ' still be deleted.
-                    If .EditFlag = EEditFlag.Edited _
-                     Or .EditFlag = EEditFlag.DeletedEdited _
-                     Or .EditFlag = EEditFlag.UnEdited _
-                     Or .EditFlag = EEditFlag.New Then
+                    If .EditFlag = EEditFlag.Modified _
+                     Or .EditFlag = EEditFlag.Registered _
+                     Or .EditFlag = EEditFlag.Appended Then
 
                         Return True
                     End If

@@ -1,4 +1,4 @@
-' Plug-ins 172, 174, 176, 035, 001, 169, 170 and 037 compile this file too, with IOPPH10PLUGIN, IT5PH33PLUGIN, IT5PH42PLUGIN, DENEBRENNEVOPH10PLUGIN, AMRPH10PLUGIN, GSMIOPPH10PLUGIN, PELMEDOR or MITALIOPLUGIN defined: their names and device data are V4.0's, V6.7's, V6.1.3's, V7.1's, V4.1's, V3.4.5's, V6.2's and V4.0.1's (MfpData).
+' Plug-ins 172, 174, 176, 035, 001, 169, 170, 037 and 038 compile this file too, with IOPPH10PLUGIN, IT5PH33PLUGIN, IT5PH42PLUGIN, DENEBRENNEVOPH10PLUGIN, AMRPH10PLUGIN, GSMIOPPH10PLUGIN, PELMEDOR, MITALIOPLUGIN or GARTALIA defined: their names and device data are V4.0's, V6.7's, V6.1.3's, V7.1's, V4.1's, V3.4.5's, V6.2's, V4.0.1's and V4.2's (MfpData).
 #If IOPPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
@@ -17,6 +17,9 @@ Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
 #ElseIf IT5PH42PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#ElseIf GARTALIA Then
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV42
 #ElseIf DENEBRENNEVOPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
