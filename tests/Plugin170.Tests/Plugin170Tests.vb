@@ -440,4 +440,67 @@ Public Class Plugin170Tests
         Assert.Contains("Scan to sales", reopened.TargetDevice.DeviceData.Address.ProgramKeyCollection.Cast(Of CProgramKey).Select(Function(k) k.Name))
     End Sub
 
+    <Fact>
+    Public Sub TitleEditedOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim page As Form = ShowFunction(view, CPelmeDorTypes.FunctionTreeNodeType.AddressTitleType, "MfpTitleSetting")
+        Dim list As ListView = Find(Of ListView)(page, "lstTitle")
+        Assert.Equal("Scan from office", list.Items(0).SubItems(2).Text)
+        ' As loaded, nothing is marked to be written.
+        Assert.False(Find(Of Button)(view, "btnWrite_AcsD").Enabled)
+        list.Items(0).Selected = True
+        Assert.Equal({"FSubjectEdit"}, Answering(Sub() Find(Of Button)(page, "btnEdit_AcsD").PerformClick(),
+                                                 Sub(dialog) Find(Of GUI.UserComponent.PsaInputText)(dialog, "txtMailInfo").Text = "Scan from lab"))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal("Scan from lab", reopened.TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(0).SubjectTitle)
+    End Sub
+
+    <Fact>
+    Public Sub TextEditedOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim page As Form = ShowFunction(view, CPelmeDorTypes.FunctionTreeNodeType.AddressTextType, "MfpTextSetting")
+        Find(Of ListView)(page, "lstTitle").Items(0).Selected = True
+        Assert.Equal({"FContentEdit"}, Answering(Sub() Find(Of Button)(page, "btnEdit_AcsD").PerformClick(),
+                                                 Sub(dialog) Find(Of GUI.UserComponent.PsaInputText)(dialog, "txtMailInfo").Text = "Here is the scan."))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal("Here is the scan.", reopened.TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(0).Content)
+    End Sub
+
+    <Fact>
+    Public Sub PrefixAndSuffixEditedOnTheirPageAreWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim page As Form = ShowFunction(view, CPelmeDorTypes.FunctionTreeNodeType.AddressPrefixSuffixType, "MfpPrefixSuffixSetting")
+        Find(Of ListView)(page, "lstData").SelectedItems.Clear()
+        Find(Of ListView)(page, "lstData").Items(1).Selected = True
+        Assert.Equal({"FSingleEdit"}, Answering(Sub() Find(Of Button)(page, "btnEdit_AcsD").PerformClick(),
+                                                Sub(dialog)
+                                                    Find(Of TextBox)(dialog, "txtPrefix").Text = "9"
+                                                    Find(Of TextBox)(dialog, "txtSuffix").Text = "*"
+                                                End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        With reopened.TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan
+            Assert.Equal("9", .PrefixSettingList(1).Prefix)
+            Assert.Equal("*", .SuffixSettingList(1).Suffix)
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub PageNameEditedOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim page As Form = ShowFunction(view, CPelmeDorTypes.FunctionTreeNodeType.AddressPageName, "MfpPageNameSetting")
+        Find(Of ListView)(page, "lstTitle").Items(0).Selected = True
+        Assert.Equal({"FPageNameEdit"}, Answering(Sub() Find(Of Button)(page, "btnEdit_AcsD").PerformClick(),
+                                                  Sub(dialog) Find(Of GUI.UserComponent.PsaInputText)(dialog, "txtPageName").Text = "Scans"))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal("Scans", reopened.TargetDevice.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(0).Name)
+    End Sub
+
 End Class

@@ -626,16 +626,16 @@ Namespace Utility
                     ' ProgramPageNameの各項目を初期化
                     ProgramPageName.Index = xmlSingleDoc.SelectSingleNode("//Index/text()").Value
 
-                    ' An absent Name, and an empty <Name/> with no text node, both count as a
-                    ' deletion: Name becomes "" and EditFlag becomes Delete. IsEntry is then left
-                    ' at its SetDefault value.
+                    ' A name read is Registered (as loaded). An absent Name, and an empty <Name/> with
+                    ' no text node, both count as no entry: Name becomes "" and EditFlag NotRegistered.
+                    ' IsEntry is then left at its SetDefault value.
                     If xmlSingleDoc.SelectSingleNode("//Name/text()") IsNot Nothing Then
                         ProgramPageName.Name = xmlSingleDoc.SelectSingleNode("//Name/text()").Value
                         ProgramPageName.IsEntry = True
-                        ProgramPageName.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
+                        ProgramPageName.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
                     Else
                         ProgramPageName.Name = ""
-                        ProgramPageName.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
+                        ProgramPageName.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     End If
 
                     ProgramPageNameInf.ProgramPageNameList.Add(ProgramPageName)

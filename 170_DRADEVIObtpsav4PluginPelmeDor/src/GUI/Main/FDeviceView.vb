@@ -270,6 +270,10 @@ Namespace GUI.Main
                      CPelmeDorTypes.FunctionTreeNodeType.AddressSpeedDialType, _
                      CPelmeDorTypes.FunctionTreeNodeType.AddressGroupType, _
                      CPelmeDorTypes.FunctionTreeNodeType.AddressProgramType, _
+                     CPelmeDorTypes.FunctionTreeNodeType.AddressTitleType, _
+                     CPelmeDorTypes.FunctionTreeNodeType.AddressTextType, _
+                     CPelmeDorTypes.FunctionTreeNodeType.AddressPrefixSuffixType, _
+                     CPelmeDorTypes.FunctionTreeNodeType.AddressPageName, _
                      CPelmeDorTypes.FunctionTreeNodeType.BoxList, _
                      CPelmeDorTypes.FunctionTreeNodeType.AdminWeeklySettingType
                     Return True
@@ -297,6 +301,14 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpGroupSetting(info, device, m_ParameterInfo)
                 Case CPelmeDorTypes.FunctionTreeNodeType.AddressProgramType
                     Return New MdiChild.AddressSetting.MfpProgramKeySetting(info, device, m_ParameterInfo)
+                Case CPelmeDorTypes.FunctionTreeNodeType.AddressTitleType
+                    Return New MdiChild.AddressSetting.MfpTitleSetting(info, device, m_ParameterInfo)
+                Case CPelmeDorTypes.FunctionTreeNodeType.AddressTextType
+                    Return New MdiChild.AddressSetting.MfpTextSetting(info, device, m_ParameterInfo)
+                Case CPelmeDorTypes.FunctionTreeNodeType.AddressPrefixSuffixType
+                    Return New MdiChild.AddressSetting.MfpPrefixSuffixSetting(info, device, m_ParameterInfo)
+                Case CPelmeDorTypes.FunctionTreeNodeType.AddressPageName
+                    Return New MdiChild.AddressSetting.MfpPageNameSetting(info, device, m_ParameterInfo)
                 Case CPelmeDorTypes.FunctionTreeNodeType.BoxList
                     Return New MdiChild.BoxInfo.MfpBoxList(info, device, m_ParameterInfo)
                 Case CPelmeDorTypes.FunctionTreeNodeType.AdminWeeklySettingType

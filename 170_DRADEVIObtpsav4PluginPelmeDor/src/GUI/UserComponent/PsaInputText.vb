@@ -16,6 +16,10 @@ Namespace GUI.UserComponent
             AlphaNum
             Address
             ctComboBoxStyle
+            ' A title, a text of several lines (plug-in 037's editors) and a page name (038's editor).
+            [String]
+            ieMultiLine
+            TextBox
         End Enum
 
         Public Sub New()
@@ -47,6 +51,7 @@ Namespace GUI.UserComponent
             If objDefine IsNot Nothing AndAlso Integer.TryParse(objDefine.MaxLength, intMax) AndAlso intMax > 0 Then
                 Me.MaxLength = intMax
             End If
+            If enmType = ControlType.ieMultiLine Then Me.Multiline = True
             If enmType = ControlType.Necessary AndAlso objLabelNecessary IsNot Nothing AndAlso objTitle IsNot Nothing Then
                 objTitle.Text = objLabelNecessary.Text & objTitle.Text
             End If

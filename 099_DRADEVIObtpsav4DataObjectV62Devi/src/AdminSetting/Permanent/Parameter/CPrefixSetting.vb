@@ -9,7 +9,7 @@ Namespace AdminSetting.Permanent.Parameter
     ''' 暗号化文書用パスワードプレフィクスに使用するCPrefixSettingクラスの定義です
     ''' </summary>
     ''' <remarks></remarks>
-    <System.Xml.Serialization.XmlType(Namespace:="DataObjectV62.Device.AdminSetting.Permanent.Parameter")> _
+    <System.Xml.Serialization.XmlType(TypeName:="PrefixInfo")> _
     Public Class CPrefixSetting
 #Region "Constructor"
         ''' <summary>

@@ -4,7 +4,7 @@ Namespace AdminSetting.Permanent.Parameter
     ''' <summary>
     ''' XmlType fixes the serialized list name as PrefixInfoList.
     ''' </summary>
-    <XmlType(Namespace:="DataObjectV62.Device.AdminSetting.Permanent.Parameter")> _
+    <XmlType(TypeName:="PrefixInfoList")> _
     Public Class CPrefixSettingCollection
         Inherits System.Collections.CollectionBase
 

@@ -193,7 +193,7 @@ Namespace GUI.MdiChild.AddressSetting
         ''' Takes a zero-based index into the live ProgramPageNameList, the same value that is
         ''' stored in each row's Tag.
         ''' </summary>
-        Private Default Property GetObject(ByVal intObjectIndex As Integer) As DataObjectV62.Device.Address.Parameter.CProgramPageName
+        Private Property GetObject(ByVal intObjectIndex As Integer) As DataObjectV62.Device.Address.Parameter.CProgramPageName
             Get
                 Return m_DeviceInfo.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Item(intObjectIndex)
             End Get

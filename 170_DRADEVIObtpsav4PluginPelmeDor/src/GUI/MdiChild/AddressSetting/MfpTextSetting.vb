@@ -573,5 +573,15 @@ Public Class MfpTextSetting
         Next
         Return False
     End Function
+    ''' <summary>
+    ''' Draws each row's state again (its edit state and the default mark), after the default
+    ''' changed.
+    ''' </summary>
+    Private Sub setListViewItemStatus()
+        For Each objListViewItem As ListViewItem In Me.lstTitle.Items
+            Me.DispListViewItem(objListViewItem)
+        Next
+    End Sub
+
 End Class
 End Namespace

@@ -1,4 +1,4 @@
-' Plug-ins 173, 172, 176 and 035 compile this file too, with IOPPH20PLUGIN, IOPPH10PLUGIN, IT5PH42PLUGIN or DENEBRENNEVOPH10PLUGIN defined: their names and device data are V3.4's, V4.0's, V6.1.3's and V7.1's (MfpData).
+' Plug-ins 173, 172, 176, 035 and 170 compile this file too, with IOPPH20PLUGIN, IOPPH10PLUGIN, IT5PH42PLUGIN, DENEBRENNEVOPH10PLUGIN or PELMEDOR defined: their names and device data are V3.4's, V4.0's, V6.1.3's, V7.1's and V6.2's (MfpData).
 #If IOPPH20PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Define.Objects.Defines.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Utility
@@ -15,6 +15,10 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV613
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Define.Objects.Defines.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Utility
 Imports DRADEVIO.bt.psa.v4.DataObjectV71
+#ElseIf PELMEDOR Then
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Define.Objects.Defines.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Utility
+Imports DRADEVIO.bt.psa.v4.DataObjectV62
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Define.Objects.Defines.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Utility
