@@ -550,7 +550,7 @@ Public Class Plugin176Tests
         Assert.Equal({"FEditServerGroup"}, Answering(Sub() Find(Of Button)(page, "btnEdit_AcsD").PerformClick(),
                                                      Sub(dialog)
                                                          Find(Of TextBox)(dialog, "txtServerGroupName").Text = "Branch"
-                                                         Find(Of ComboBox)(dialog, "cmbServerSelect1").SelectedItem = "1"
+                                                         Find(Of ComboBox)(dialog, "cmbServerSelect1").SelectedValue = "2"
                                                          Find(Of RadioButton)(dialog, "rdoRoundRobinDisable").Checked = True
                                                      End Sub))
         list.SelectedItems.Clear()
@@ -562,7 +562,8 @@ Public Class Plugin176Tests
         Dim reopened As FDeviceView = Open(NewPlugin())
         Dim groups As List(Of DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.Parameter.CServerGroupInfo) = reopened.TargetDevice.DeviceData.Authentication.AuthSetting.ServerGroupSetting.ServerGroupInfoList.Cast(Of DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.Parameter.CServerGroupInfo).ToList()
         Assert.Equal({"Main office", "Branch"}, groups.Select(Function(g) g.ServerGroupName))
-        Assert.True(groups.All(Function(g) g.IsEntry() AndAlso g.ServerSelect1 = "1"))
+        Assert.True(groups.All(Function(g) g.IsEntry()))
+        Assert.Equal({"1", "2"}, groups.Select(Function(g) g.ServerSelect1))
         Assert.Equal("RoundRobinDisable", groups(1).ServerGroupConnectSetting)
     End Sub
 

@@ -1,13 +1,14 @@
 ' Written for plug-in 176, which holds the server-group page (MfpServerGroupInfo) but no part holds its editor: the
-' shortest form the page calls (its EditServerGroupInfo, shown as a dialog) and the list's columns show.
+' shortest form the page calls (its EditServerGroupInfo, shown as a dialog), over the choices and checks of
+' Utility.CServerGroupInfo.
 Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 
 Namespace GUI.Setting.Authentication.AuthServer
     ''' <summary>
-    ''' The editor of one server group: its name, its first and second authentication server (by
-    ''' number; "0" for no second one) and whether the device connects to them in turn. OK writes
-    ''' them into EditServerGroupInfo.
+    ''' The editor of one server group: its name, its first and second authentication server (those
+    ''' no other group uses; "0" for no second one) and whether the device connects to them in turn.
+    ''' OK writes them into EditServerGroupInfo once they pass the group's checks.
     ''' </summary>
     Public Class FEditServerGroup
         Inherits Form
@@ -24,9 +25,14 @@ Namespace GUI.Setting.Authentication.AuthServer
         Friend WithEvents btnOK As New Button With {.Name = "btnOK", .Text = "OK", .Left = 176, .Top = 148, .Width = 88}
         Friend btnCancel As New Button With {.Name = "btnCancel", .Text = "Cancel", .Left = 272, .Top = 148, .Width = 88, .DialogResult = DialogResult.Cancel}
 
+        Private myParameterInfo As CParameterInfo
+        Private myDeviceInfo As DataObjectV613.CDevice
+
         Public Property EditServerGroupInfo() As CServerGroupInfo
 
         Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV613.CDevice)
+            myParameterInfo = _ParameterInfo
+            myDeviceInfo = _DeviceInfo
             Me.Name = "FEditServerGroup"
             Me.Text = "Server group"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
@@ -35,34 +41,36 @@ Namespace GUI.Setting.Authentication.AuthServer
             Me.AcceptButton = btnOK
             Me.CancelButton = btnCancel
             CFormUtility.SetControlStyle(Me, ToolTip1)
-            ' The servers to choose from are the device's registered authentication servers.
-            cmbServerSelect2.Items.Add("0")
-            For Each objServer As CAuthenticationServerInfo In _DeviceInfo.DeviceData.Authentication.AuthSetting.ServerGroupSetting.AuthenticationServerInfoList
-                If objServer.IsEntry() Then
-                    cmbServerSelect1.Items.Add(objServer.Index)
-                    cmbServerSelect2.Items.Add(objServer.Index)
-                End If
-            Next
         End Sub
 
         Protected Overrides Sub OnLoad(ByVal e As EventArgs)
             MyBase.OnLoad(e)
+            CFormUtility.SetComboBoxItem(cmbServerSelect1, Utility.CServerGroupInfo.GetServerSelect1ItemList(myDeviceInfo, EditServerGroupInfo))
+            CFormUtility.SetComboBoxItem(cmbServerSelect2, Utility.CServerGroupInfo.GetServerSelect2ItemList(myDeviceInfo, EditServerGroupInfo))
             With EditServerGroupInfo
                 txtServerGroupName.Text = .ServerGroupName
-                cmbServerSelect1.SelectedItem = .ServerSelect1
-                cmbServerSelect2.SelectedItem = .ServerSelect2
+                cmbServerSelect1.SelectedIndex = -1
+                If Not String.IsNullOrEmpty(.ServerSelect1) Then cmbServerSelect1.SelectedValue = .ServerSelect1
+                cmbServerSelect2.SelectedValue = .ServerSelect2
                 rdoRoundRobinEnable.Checked = .ServerGroupConnectSetting <> CServerGroupInfo.ServerGroupConnectSetting_RoundRobinDisable
                 rdoRoundRobinDisable.Checked = Not rdoRoundRobinEnable.Checked
             End With
         End Sub
 
         Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
-            With EditServerGroupInfo
+            Dim objInfo As CServerGroupInfo = EditServerGroupInfo.Copy()
+            With objInfo
                 .ServerGroupName = txtServerGroupName.Text
-                If cmbServerSelect1.SelectedItem IsNot Nothing Then .ServerSelect1 = CStr(cmbServerSelect1.SelectedItem)
-                If cmbServerSelect2.SelectedItem IsNot Nothing Then .ServerSelect2 = CStr(cmbServerSelect2.SelectedItem)
+                .ServerSelect1 = If(cmbServerSelect1.SelectedValue Is Nothing, "", CStr(cmbServerSelect1.SelectedValue))
+                .ServerSelect2 = If(cmbServerSelect2.SelectedValue Is Nothing, "0", CStr(cmbServerSelect2.SelectedValue))
                 .ServerGroupConnectSetting = If(rdoRoundRobinEnable.Checked, CServerGroupInfo.ServerGroupConnectSetting_RoundRobinEnable, CServerGroupInfo.ServerGroupConnectSetting_RoundRobinDisable)
             End With
+            Dim strErrorResource As String = ""
+            If Not Utility.CServerGroupInfo.Validator(objInfo, CInt(objInfo.Index) - 1, myDeviceInfo.DeviceData.Authentication.AuthSetting.ServerGroupSetting.ServerGroupInfoList, strErrorResource) Then
+                Call New CMessageBox(myParameterInfo.MessageBoxTitle).ShowErrorMsg(Me, strErrorResource)
+                Return
+            End If
+            EditServerGroupInfo = objInfo
             Me.DialogResult = DialogResult.OK
         End Sub
 
