@@ -86,6 +86,9 @@ Partial Public Class FWizardMain
 
         'この呼び出しは Windows フォーム デザイナで必要です。
         InitializeComponent()
+        ' The Cancel button (CancelButton gives it DialogResult.Cancel) asks first: under Mono, setting a modal form's
+        ' DialogResult raises its closing, which would ask again before the click.
+        btnCancel.DialogResult = DialogResult.None
 
     End Sub
 
@@ -517,8 +520,6 @@ Partial Public Class FWizardMain
 
 
         Dim appinfo As FileVersionInfo = FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly.Location)
-        ' The Cancel button carries DialogResult.Cancel, which would close the form. Setting None
-        ' keeps it open when the user answers No.
         If (MessageBox.Show(CResourceUtility.getResource("Warning_WizardAbort"), appinfo.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = DialogResult.No) Then
             Me.DialogResult = DialogResult.None
         Else
@@ -553,6 +554,7 @@ Partial Public Class FWizardMain
         If m_CloseAllow = False Then
             If btnCancel.Enabled Then
                 btnCancel.PerformClick()
+                e.Cancel = Not m_CloseAllow
             ElseIf btnNext_Acs.Enabled Then
                 btnNext_Acs.PerformClick()
             Else

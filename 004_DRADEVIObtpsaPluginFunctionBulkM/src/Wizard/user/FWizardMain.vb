@@ -61,6 +61,9 @@ Namespace Wizard.user
             CUtil.InitCulture(Me)
 
             InitializeComponent()
+            ' The Cancel button (CancelButton gives it DialogResult.Cancel) asks first: under Mono, setting a modal form's
+            ' DialogResult raises its closing, which would ask again before the click.
+            btnCancel.DialogResult = Windows.Forms.DialogResult.None
         End Sub
 
         Private Sub FWizardMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -489,8 +492,6 @@ Namespace Wizard.user
                                                          fvinfo.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
 
             If result = Windows.Forms.DialogResult.No Then
-                ' btnCancel has DialogResult Cancel, which would close the form. Setting None
-                ' keeps the wizard open when the operator answers No.
                 Me.DialogResult = Windows.Forms.DialogResult.None
                 Exit Sub
             Else
@@ -531,6 +532,7 @@ Namespace Wizard.user
             If m_CloseAllow = False Then
                 If btnCancel.Enabled = True Then
                     btnCancel.PerformClick()
+                    e.Cancel = Not m_CloseAllow
                 ElseIf btnNext_Acs.Enabled = True Then
                     btnNext_Acs.PerformClick()
                 Else
