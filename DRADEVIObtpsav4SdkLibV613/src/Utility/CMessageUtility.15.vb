@@ -93,36 +93,36 @@ Namespace Utility
                 End If
             Next
 
-            ' This runs over the rebuilt list: an entered server with Modify or Delete keeps its
-            ' detail block but ends up with IsEntryInfo False.
+            ' This runs over the rebuilt list: an entered server that is Deleted or NotRegistered
+            ' keeps its detail block but ends up with IsEntryInfo False.
             For Each workAuthServer As DataObjectV613.Device.UserAuth.Parameter.CAuthenticationServerInfo In serverGroupSetting.AuthenticationServerInfoList
-                If workAuthServer.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified Or workAuthServer.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                If workAuthServer.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted Or workAuthServer.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                     workAuthServer.IsEntryInfo = False
                 End If
             Next
 
             For Each workIccServerGroupInfo As DataObjectV613.Device.UserAuth.Parameter.CIccServerGroupInfo In serverGroupSetting.IccServerGroupInfoList
-                If workIccServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified Or workIccServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                If workIccServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted Or workIccServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                     workIccServerGroupInfo.ServerSelect1 = Nothing
                     workIccServerGroupInfo.IsEntryInfo = False
                 End If
             Next
 
             For Each workIccServerGroupServerInfo As DataObjectV613.Device.UserAuth.Parameter.CIccServerGroupServerInfo In serverGroupSetting.IccServerGroupServerInfoList
-                If workIccServerGroupServerInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified Or workIccServerGroupServerInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                If workIccServerGroupServerInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted Or workIccServerGroupServerInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                     workIccServerGroupServerInfo.IsEntryInfo = False
                 End If
             Next
 
             For Each simpleServerGroupInfo As DataObjectV613.Device.UserAuth.Parameter.CSimpleServerGroupInfo In serverGroupSetting.SimpleServerGroupInfoList
-                If simpleServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified Or simpleServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                If simpleServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted Or simpleServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                     simpleServerGroupInfo.ServerSelect1 = Nothing
                     simpleServerGroupInfo.IsEntryInfo = False
                 End If
             Next
 
             For Each simpleServerGroupServer As DataObjectV613.Device.UserAuth.Parameter.CSimpleServerGroupServerInfo In serverGroupSetting.SimpleServerGroupServerInfoList
-                If simpleServerGroupServer.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified Or simpleServerGroupServer.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                If simpleServerGroupServer.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted Or simpleServerGroupServer.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                     simpleServerGroupServer.IsEntryInfo = False
                 End If
             Next

@@ -238,7 +238,7 @@ Namespace GUI.Main
                      NodeType.AuthAccountType, NodeType.AuthUserType, _
                      NodeType.AddressRootType, NodeType.AddressSpeedDialType, NodeType.AddressGroupType, NodeType.AddressProgramType, _
                      NodeType.AddressTitleType, NodeType.AddressTextType, NodeType.AddressPrefixSuffixType, NodeType.AddressPageName, _
-                     NodeType.AdminWeeklySettingType, NodeType.AuthServerGroupInfo
+                     NodeType.AdminWeeklySettingType, NodeType.AuthServerGroupInfo, NodeType.AuthICCServerGroupInfoList, NodeType.AuthICCServerGroupServerInfoList
                     Return True
             End Select
             Return False
@@ -276,6 +276,10 @@ Namespace GUI.Main
                     Return New MdiChild.AdminSetting.PowerManage.MfpWeeklyTimerSetting(info, device, m_ParameterInfo)
                 Case NodeType.AuthServerGroupInfo
                     Return New MdiChild.AuthSetting.MfpServerGroupInfo(info, device, m_ParameterInfo)
+                Case NodeType.AuthICCServerGroupInfoList
+                    Return New MdiChild.AuthSetting.MfpICCServerGroupInfo(info, device, m_ParameterInfo)
+                Case NodeType.AuthICCServerGroupServerInfoList
+                    Return New MdiChild.AuthSetting.MfpICCServerGroupServerInfo(info, device, m_ParameterInfo)
             End Select
             Return Nothing
         End Function

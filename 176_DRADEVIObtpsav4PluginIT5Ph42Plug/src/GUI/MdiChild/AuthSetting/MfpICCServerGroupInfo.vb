@@ -332,9 +332,8 @@ Public Class MfpICCServerGroupInfo
         btnDelete_Acs.PerformClick()
     End Sub
     Private Sub btnDelete_Acs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete_Acs.Click
-        ' Each selected row's new flag depends on its flag before deletion. Entry and NoChange
-        ' become Deleted. EntryNew, Modify and ModifyNew become Delete. Any other flag is left as
-        ' it is.
+        ' Each selected row's new flag depends on its flag before deletion. Modified and Registered
+        ' become Deleted; Appended becomes NotRegistered. Any other flag is left as it is.
         If myMessageBox.ShowYesNoMsg("Message_DeleteAddressItem") = DialogResult.Yes Then
             '全選択ラインの編集状態を設定する
             '削除前の状態より判断する
@@ -342,13 +341,11 @@ Public Class MfpICCServerGroupInfo
                 Dim objData As DataObjectV613.Device.UserAuth.Parameter.CIccServerGroupInfo = SelectedObject(intRows)
                 Select Case objData.EditFlag
                     '新規データとして追加したデータを消去の場合、状態：「-」に設定する
-                    Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Entry, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NoChange
+                    Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
                         objData.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
                         '登録済みデータを消去の場合、状態:「削除」に設定する
-                    Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.EntryNew
-                        objData.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.ModifyNew
-                        objData.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
+                        objData.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
                 objData.SetDefault()
                 ' SelectedItems(intRows) is the same row whose data was changed just above.
@@ -406,18 +403,18 @@ Public Class MfpICCServerGroupInfo
         Else
             'ダイルログより、データが更新されている場合、状態を設定する
             Select Case EditFlag
-                ' NoChange becomes Entry and Delete becomes EntryNew. Both are marked as entry
-                ' info. Other flags keep the value copied into the dialog.
-                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NoChange
+                ' Registered becomes Modified and NotRegistered becomes Appended. Both are marked as
+                ' entry info. Other flags keep the value copied into the dialog.
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
                     '変更されていない場合、状態を「○：変更あり(変更対象)」に設定する
-                    objIccServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Entry
+                    objIccServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
                     objIccServerGroupInfo.IsEntryInfo = True
 
-                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.EntryNew, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Entry
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
                     '新規追加または変更あり(変更対象)の場合、状態に変更なし
-                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     '削除の場合、状態を「●：変更あり(変更対象)」に設定する
-                    objIccServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.EntryNew
+                    objIccServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
                     objIccServerGroupInfo.IsEntryInfo = True
             End Select
         End If

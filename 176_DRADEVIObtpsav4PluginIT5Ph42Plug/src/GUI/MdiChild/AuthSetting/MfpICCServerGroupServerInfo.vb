@@ -325,19 +325,15 @@ Public Class MfpICCServerGroupServerInfo
             With lstTitle
                 For i = 0 To .SelectedItems.Count - 1
                     With SelectedObject(i)
-                        ' New entries become DELETE and modified originals become ORIGDELETE. Any
+                        ' New entries become NotRegistered and loaded or modified ones Deleted. Any
                         ' other flag is left as is, but SetDefault still runs on that row.
                         Select Case .EditFlag
-                            Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NEW, _
-                                 DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NEWEntry
-                                .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.DELETE
+                            Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
+                                .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                            Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.MODIFY
-                                .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.ORIGDELETE
-
-                            Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.MODIFYEntry, _
-                                 DataObjectV613.Device.Common.CEnumDefine.EEditFlag.EntryModify
-                                .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.ORIGDELETE
+                            Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
+                                .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                         End Select
                         .SetDefault()
@@ -393,14 +389,14 @@ Public Class MfpICCServerGroupServerInfo
         If objIccServerGroupServerInfo.Equals(GetOriginalInfo(intObjectIndex)) Then
             objIccServerGroupServerInfo.EditFlag = editFlagOriginal
         Else
-            ' NEWEntry becomes NEW and ORIGDELETE becomes MODIFY, both marked as entry info. Any
-            ' other original flag keeps the flag the dialog set.
+            ' NotRegistered becomes Appended and Registered becomes Modified, both marked as entry
+            ' info. Any other original flag keeps the flag the dialog set.
             Select Case editFlagOriginal
-                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NEWEntry
-                    objIccServerGroupServerInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NEW
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    objIccServerGroupServerInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
                     objIccServerGroupServerInfo.IsEntryInfo = True
-                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.ORIGDELETE
-                    objIccServerGroupServerInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.MODIFY
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objIccServerGroupServerInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
                     objIccServerGroupServerInfo.IsEntryInfo = True
             End Select
         End If

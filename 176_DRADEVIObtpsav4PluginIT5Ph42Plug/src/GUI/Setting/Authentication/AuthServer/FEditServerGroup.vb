@@ -1,6 +1,6 @@
-' Written for plug-in 176, which holds the server-group page (MfpServerGroupInfo) but no part holds its editor: the
-' shortest form the page calls (its EditServerGroupInfo, shown as a dialog), over the choices and checks of
-' Utility.CServerGroupInfo.
+' Written for plug-in 176, which holds the server-group pages (MfpServerGroupInfo, MfpICCServerGroupInfo) but no part
+' holds their editors: the shortest form the pages call (the group to edit, shown as a dialog), over the choices and
+' checks of Utility.CServerGroupInfo (FEditIccServerGroup: Utility.CAuthICCServerGroupInfo).
 Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 
@@ -25,15 +25,24 @@ Namespace GUI.Setting.Authentication.AuthServer
         Friend WithEvents btnOK As New Button With {.Name = "btnOK", .Text = "OK", .Left = 176, .Top = 148, .Width = 88}
         Friend btnCancel As New Button With {.Name = "btnCancel", .Text = "Cancel", .Left = 272, .Top = 148, .Width = 88, .DialogResult = DialogResult.Cancel}
 
-        Private myParameterInfo As CParameterInfo
-        Private myDeviceInfo As DataObjectV613.CDevice
+        Protected myParameterInfo As CParameterInfo
+        Protected myDeviceInfo As DataObjectV613.CDevice
+        ''' <summary>The group edited, of either kind: both have the members read here.</summary>
+        Protected myEditGroup As Object
 
         Public Property EditServerGroupInfo() As CServerGroupInfo
+            Get
+                Return CType(myEditGroup, CServerGroupInfo)
+            End Get
+            Set(ByVal value As CServerGroupInfo)
+                myEditGroup = value
+            End Set
+        End Property
 
         Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV613.CDevice)
             myParameterInfo = _ParameterInfo
             myDeviceInfo = _DeviceInfo
-            Me.Name = "FEditServerGroup"
+            Me.Name = Me.GetType().Name
             Me.Text = "Server group"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
             Me.ClientSize = New Drawing.Size(372, 184)
@@ -43,34 +52,42 @@ Namespace GUI.Setting.Authentication.AuthServer
             CFormUtility.SetControlStyle(Me, ToolTip1)
         End Sub
 
+        Protected Overridable Function GetServerSelect1ItemList() As ArrayList
+            Return Utility.CServerGroupInfo.GetServerSelect1ItemList(myDeviceInfo, EditServerGroupInfo)
+        End Function
+
+        Protected Overridable Function GetServerSelect2ItemList() As ArrayList
+            Return Utility.CServerGroupInfo.GetServerSelect2ItemList(myDeviceInfo, EditServerGroupInfo)
+        End Function
+
+        Protected Overridable Function Validator(ByVal objGroup As Object, ByRef strErrorResource As String) As Boolean
+            Return Utility.CServerGroupInfo.Validator(CType(objGroup, CServerGroupInfo), CInt(objGroup.Index) - 1, myDeviceInfo.DeviceData.Authentication.AuthSetting.ServerGroupSetting.ServerGroupInfoList, strErrorResource)
+        End Function
+
         Protected Overrides Sub OnLoad(ByVal e As EventArgs)
             MyBase.OnLoad(e)
-            CFormUtility.SetComboBoxItem(cmbServerSelect1, Utility.CServerGroupInfo.GetServerSelect1ItemList(myDeviceInfo, EditServerGroupInfo))
-            CFormUtility.SetComboBoxItem(cmbServerSelect2, Utility.CServerGroupInfo.GetServerSelect2ItemList(myDeviceInfo, EditServerGroupInfo))
-            With EditServerGroupInfo
-                txtServerGroupName.Text = .ServerGroupName
-                cmbServerSelect1.SelectedIndex = -1
-                If Not String.IsNullOrEmpty(.ServerSelect1) Then cmbServerSelect1.SelectedValue = .ServerSelect1
-                cmbServerSelect2.SelectedValue = .ServerSelect2
-                rdoRoundRobinEnable.Checked = .ServerGroupConnectSetting <> CServerGroupInfo.ServerGroupConnectSetting_RoundRobinDisable
-                rdoRoundRobinDisable.Checked = Not rdoRoundRobinEnable.Checked
-            End With
+            CFormUtility.SetComboBoxItem(cmbServerSelect1, GetServerSelect1ItemList())
+            CFormUtility.SetComboBoxItem(cmbServerSelect2, GetServerSelect2ItemList())
+            txtServerGroupName.Text = CStr(myEditGroup.ServerGroupName)
+            cmbServerSelect1.SelectedIndex = -1
+            If Not String.IsNullOrEmpty(CStr(myEditGroup.ServerSelect1)) Then cmbServerSelect1.SelectedValue = myEditGroup.ServerSelect1
+            cmbServerSelect2.SelectedValue = myEditGroup.ServerSelect2
+            rdoRoundRobinEnable.Checked = CStr(myEditGroup.ServerGroupConnectSetting) <> CServerGroupInfo.ServerGroupConnectSetting_RoundRobinDisable
+            rdoRoundRobinDisable.Checked = Not rdoRoundRobinEnable.Checked
         End Sub
 
         Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
-            Dim objInfo As CServerGroupInfo = EditServerGroupInfo.Copy()
-            With objInfo
-                .ServerGroupName = txtServerGroupName.Text
-                .ServerSelect1 = If(cmbServerSelect1.SelectedValue Is Nothing, "", CStr(cmbServerSelect1.SelectedValue))
-                .ServerSelect2 = If(cmbServerSelect2.SelectedValue Is Nothing, "0", CStr(cmbServerSelect2.SelectedValue))
-                .ServerGroupConnectSetting = If(rdoRoundRobinEnable.Checked, CServerGroupInfo.ServerGroupConnectSetting_RoundRobinEnable, CServerGroupInfo.ServerGroupConnectSetting_RoundRobinDisable)
-            End With
+            Dim objGroup As Object = myEditGroup.Copy()
+            objGroup.ServerGroupName = txtServerGroupName.Text
+            objGroup.ServerSelect1 = If(cmbServerSelect1.SelectedValue Is Nothing, "", CStr(cmbServerSelect1.SelectedValue))
+            objGroup.ServerSelect2 = If(cmbServerSelect2.SelectedValue Is Nothing, "0", CStr(cmbServerSelect2.SelectedValue))
+            objGroup.ServerGroupConnectSetting = If(rdoRoundRobinEnable.Checked, CServerGroupInfo.ServerGroupConnectSetting_RoundRobinEnable, CServerGroupInfo.ServerGroupConnectSetting_RoundRobinDisable)
             Dim strErrorResource As String = ""
-            If Not Utility.CServerGroupInfo.Validator(objInfo, CInt(objInfo.Index) - 1, myDeviceInfo.DeviceData.Authentication.AuthSetting.ServerGroupSetting.ServerGroupInfoList, strErrorResource) Then
+            If Not Validator(objGroup, strErrorResource) Then
                 Call New CMessageBox(myParameterInfo.MessageBoxTitle).ShowErrorMsg(Me, strErrorResource)
                 Return
             End If
-            EditServerGroupInfo = objInfo
+            myEditGroup = objGroup
             Me.DialogResult = DialogResult.OK
         End Sub
 
