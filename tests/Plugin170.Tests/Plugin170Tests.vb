@@ -503,4 +503,22 @@ Public Class Plugin170Tests
         Assert.Equal("Scans", reopened.TargetDevice.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(0).Name)
     End Sub
 
+    <Fact>
+    Public Sub AuthServerEditedOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim serverView As Form = ShowFunction(view, CPelmeDorTypes.FunctionTreeNodeType.AuthModeServerType, "MfpServerSetting")
+        Dim rows As ListView = Find(Of ListView)(serverView, "lstTitle")
+        rows.SelectedItems.Clear()
+        rows.Items(0).Selected = True
+        Assert.Equal({"FEditLDAP"}, Answering(Sub() Find(Of Button)(serverView, "btnEdit_AcsD").PerformClick(),
+                                              Sub(dialog)
+                                                  Find(Of TextBox)(dialog, "txtServerName").Text = "ldap2"
+                                                  Find(Of TextBox)(dialog, "txtServerAddress").Text = "ldap2.psa.test"
+                                              End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim server = Open(NewPlugin()).TargetDevice.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(0)
+        Assert.Equal({"ldap2", "ldap2.psa.test"}, {server.ServerName, server.LdapServerInfo.ServerAddress})
+    End Sub
+
 End Class

@@ -266,6 +266,7 @@ Namespace GUI.Main
                      CPelmeDorTypes.FunctionTreeNodeType.DeviceCounterType, _
                      CPelmeDorTypes.FunctionTreeNodeType.AuthAccountType, _
                      CPelmeDorTypes.FunctionTreeNodeType.AuthUserType, _
+                     CPelmeDorTypes.FunctionTreeNodeType.AuthModeServerType, _
                      CPelmeDorTypes.FunctionTreeNodeType.AddressRootType, _
                      CPelmeDorTypes.FunctionTreeNodeType.AddressSpeedDialType, _
                      CPelmeDorTypes.FunctionTreeNodeType.AddressGroupType, _
@@ -293,6 +294,8 @@ Namespace GUI.Main
                     Return New MdiChild.AuthSetting.MfpTrackSetting(info, device, m_ParameterInfo)
                 Case CPelmeDorTypes.FunctionTreeNodeType.AuthUserType
                     Return New MdiChild.AuthSetting.MfpUserSetting(info, device, m_ParameterInfo)
+                Case CPelmeDorTypes.FunctionTreeNodeType.AuthModeServerType
+                    Return New MdiChild.AuthSetting.MfpServerSetting(info, device, m_ParameterInfo)
                 Case CPelmeDorTypes.FunctionTreeNodeType.AddressRootType
                     Return New MdiChild.AddressSetting.MfpAddressInfo(info, device, m_ParameterInfo)
                 Case CPelmeDorTypes.FunctionTreeNodeType.AddressSpeedDialType

@@ -38,5 +38,9 @@ Partial Public Class UCtlIconListAuth
         Return GetImageIndex(objUserInfo.EditFlag)
     End Function
 
+    Public Shared Function GetImageIndex(ByVal objAuthenticationServerInfo As DataObjectV62.Device.UserAuth.Parameter.CAuthenticationServerInfo) As Integer
+        Return GetImageIndex(objAuthenticationServerInfo.EditFlag)
+    End Function
+
 End Class
 End Namespace
