@@ -201,8 +201,8 @@ Namespace Wizard.track
 
         Private Sub FWizardMain_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
             If m_CloseAllow Then Return
-            e.Cancel = True
             If btnCancel.Enabled Then btnCancel.PerformClick()
+            e.Cancel = Not m_CloseAllow
         End Sub
 
         ''' <summary>The devices selected and locked by the load are released.</summary>
