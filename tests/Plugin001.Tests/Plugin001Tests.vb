@@ -329,6 +329,8 @@ Public Class Plugin001Tests
     <Fact>
     Public Sub TextEditedOnItsPageIsWrittenAndReadBack()
         Dim view As FDeviceView = Open(NewPlugin())
+        ' As loaded, no page is marked edited (a marked node is bold).
+        Assert.DoesNotContain(Flatten(Find(Of TreeView)(view, "tvwFunction").Nodes), Function(n) n.NodeFont.Bold)
         Dim textView As Form = ShowFunction(view, CAmrPh10PluginTypes.FunctionTreeNodeType.AddressTextType, "MfpTextSetting")
         Dim texts As ListView = Find(Of ListView)(textView, "lstTitle")
         texts.SelectedItems.Clear()

@@ -268,15 +268,15 @@ Partial Public Class CMessageUtility
                 newDoc.LoadXml(xmlPageNo.OuterXml)
 
                 prgPage.Index = newDoc.SelectSingleNode("//Index/text()").Value
-                ' A page with no Name text, including an empty Name element, is marked for
-                ' deletion with an empty name.
+                ' A page name read is Registered (as loaded). A page with no Name text, including an
+                ' empty Name element, is no entry: an empty name, NotRegistered.
                 If Not newDoc.SelectSingleNode("//Name/text()") Is Nothing Then
                     prgPage.Name = newDoc.SelectSingleNode("//Name/text()").Value
                     prgPage.IsEntry = True
-                    prgPage.EditFlag = Common.CEnumDefine.EEditFlag.Appended
+                    prgPage.EditFlag = Common.CEnumDefine.EEditFlag.Registered
                 Else
                     prgPage.Name = ""
-                    prgPage.EditFlag = Common.CEnumDefine.EEditFlag.Deleted
+                    prgPage.EditFlag = Common.CEnumDefine.EEditFlag.NotRegistered
                 End If
                 ProgramPageNameInf.ProgramPageNameList.Add(prgPage)
 

@@ -15,44 +15,44 @@ Namespace SdkLibV41.Converter
     Public Class CAddressConverter
         ''' <summary>
         ''' Gives every entry in the four lists an edit flag, and none is left unchanged. Subject
-        ''' and content entries use IsEntry: Update if it is set, Delete if not. Empty lists are
+        ''' and content entries use IsEntry: Registered (as loaded) if it is set, NotRegistered if not. Empty lists are
         ''' skipped.
         ''' </summary>
         Public Shared Sub SetToScanSettingFromSdk(ByRef dest As DataObjectV41.Device.AdminSetting.Permanent.CScan)
             For intIndex As Integer = 0 To dest.SubjectSettingList.Count - 1
                 If dest.SubjectSettingList.Item(intIndex).IsEntry Then
-                    dest.SubjectSettingList.Item(intIndex).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                    dest.SubjectSettingList.Item(intIndex).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
                 Else
-                    dest.SubjectSettingList.Item(intIndex).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    dest.SubjectSettingList.Item(intIndex).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End If
             Next
             For intIndex As Integer = 0 To dest.ContentSettingList.Count - 1
                 If dest.ContentSettingList.Item(intIndex).IsEntry Then
-                    dest.ContentSettingList.Item(intIndex).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                    dest.ContentSettingList.Item(intIndex).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
                 Else
-                    dest.ContentSettingList.Item(intIndex).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    dest.ContentSettingList.Item(intIndex).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                 End If
             Next
 
-            ' A prefix or suffix that is Nothing or "" is marked Delete. Any other text is marked
-            ' Update.
+            ' A prefix or suffix that is Nothing or "" is NotRegistered. Any other text is Registered
+            ' (as loaded).
             For intIndex As Integer = 0 To dest.PrefixSettingList.Count - 1
                 If dest.PrefixSettingList.Item(intIndex).Prefix Is Nothing OrElse _
                     "".Equals(dest.PrefixSettingList.Item(intIndex).Prefix) Then
 
-                    dest.PrefixSettingList.Item(intIndex).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    dest.PrefixSettingList.Item(intIndex).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 Else
-                    dest.PrefixSettingList.Item(intIndex).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                    dest.PrefixSettingList.Item(intIndex).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
 
             For intIndex As Integer = 0 To dest.SuffixSettingList.Count - 1
                 If dest.SuffixSettingList.Item(intIndex).Suffix Is Nothing OrElse _
                     "".Equals(dest.SuffixSettingList.Item(intIndex).Suffix) Then
-                    dest.SuffixSettingList.Item(intIndex).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    dest.SuffixSettingList.Item(intIndex).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 Else
-                    dest.SuffixSettingList.Item(intIndex).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                    dest.SuffixSettingList.Item(intIndex).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
 
