@@ -609,4 +609,26 @@ Public Class Plugin176Tests
         End With
     End Sub
 
+    <Fact>
+    Public Sub SimpleServerGroupEditedOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim page As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AuthSimpleServerGroupInfoList, "MfpSimpleServerGroupInfo")
+        Dim list As ListView = Find(Of ListView)(page, "lstTitle")
+        Assert.Equal("Print servers", list.Items(0).SubItems(2).Text)
+        list.Items(0).Selected = True
+        Assert.Equal({"FEditSimpleServerGroup"}, Answering(Sub() Find(Of Button)(page, "btnEdit_Acs").PerformClick(),
+                                                           Sub(dialog)
+                                                               Find(Of TextBox)(dialog, "txtServerGroupName").Text = "Printers"
+                                                               Find(Of RadioButton)(dialog, "rdoRoundRobinDisable").Checked = True
+                                                           End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        With reopened.TargetDevice.DeviceData.Authentication.AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList(0)
+            Assert.Equal("Printers", .ServerGroupName)
+            Assert.Equal("1", .ServerSelect1)
+            Assert.Equal("RoundRobinDisable", .ServerGroupConnectSetting)
+        End With
+    End Sub
+
 End Class

@@ -6,6 +6,14 @@ Namespace Utility
     ''' </summary>
     Public Class CAuthSimpleServerGroupInfo
 
+        ''' <summary>The items of the simple server-group list, by the numbers its columns carry.</summary>
+        Public Enum ESimpleServerGroupItem
+            No_EditStatus = 0
+            No_Index = 1
+            No_Name = 2
+            No_ConnectSetting = 3
+        End Enum
+
         Public Shared Function CreateListColumns() As CListView.CListColumnCollection
             Dim objListColumnCollection As New CListView.CListColumnCollection
             With objListColumnCollection
@@ -16,6 +24,15 @@ Namespace Utility
             End With
             Return objListColumnCollection
         End Function
+
+        Public Shared Sub ResetListColumns(ByVal objListColumnCollection As CListView.CListColumnCollection, ByVal lstView As ListView)
+            With lstView
+                Call .Clear()
+                For Each objColumn As CListView.CListColumn In objListColumnCollection
+                    Call objColumn.AddColumn(.Columns)
+                Next
+            End With
+        End Sub
 
     End Class
 End Namespace

@@ -238,7 +238,8 @@ Namespace GUI.Main
                      NodeType.AuthAccountType, NodeType.AuthUserType, _
                      NodeType.AddressRootType, NodeType.AddressSpeedDialType, NodeType.AddressGroupType, NodeType.AddressProgramType, _
                      NodeType.AddressTitleType, NodeType.AddressTextType, NodeType.AddressPrefixSuffixType, NodeType.AddressPageName, _
-                     NodeType.AdminWeeklySettingType, NodeType.AuthServerGroupInfo, NodeType.AuthICCServerGroupInfoList, NodeType.AuthICCServerGroupServerInfoList
+                     NodeType.AdminWeeklySettingType, NodeType.AuthServerGroupInfo, NodeType.AuthICCServerGroupInfoList, NodeType.AuthICCServerGroupServerInfoList, _
+                     NodeType.AuthSimpleServerGroupInfoList
                     Return True
             End Select
             Return False
@@ -280,6 +281,8 @@ Namespace GUI.Main
                     Return New MdiChild.AuthSetting.MfpICCServerGroupInfo(info, device, m_ParameterInfo)
                 Case NodeType.AuthICCServerGroupServerInfoList
                     Return New MdiChild.AuthSetting.MfpICCServerGroupServerInfo(info, device, m_ParameterInfo)
+                Case NodeType.AuthSimpleServerGroupInfoList
+                    Return New MdiChild.AuthSetting.MfpSimpleServerGroupInfo(info, device, m_ParameterInfo)
             End Select
             Return Nothing
         End Function

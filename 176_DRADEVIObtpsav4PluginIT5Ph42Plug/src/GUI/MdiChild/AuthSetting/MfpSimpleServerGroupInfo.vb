@@ -85,14 +85,14 @@ Public Class MfpSimpleServerGroupInfo
     ''' --------------------------------------------------------------------
     Private Function GetItemData(ByVal objSimpleServerGroupInfo As DataObjectV613.Device.UserAuth.Parameter.CSimpleServerGroupInfo, ByVal intItemNo As Integer) As String
 		Select Case intItemNo
-			Case DataObjectV613.Device.UserAuth.Parameter.CEnumDefine.ESimpleServerGroupItem.No_EditStatus
+			Case IT5Ph42Plugin.Utility.CAuthSimpleServerGroupInfo.ESimpleServerGroupItem.No_EditStatus
 				Return m_ParameterInfo.GetStatusMessage(objSimpleServerGroupInfo.EditFlag)
-			Case DataObjectV613.Device.UserAuth.Parameter.CEnumDefine.ESimpleServerGroupItem.No_Index
+			Case IT5Ph42Plugin.Utility.CAuthSimpleServerGroupInfo.ESimpleServerGroupItem.No_Index
 				' Index is a string, so "3" is shown as "03 " and "12" stays "12 ".
 				Return objSimpleServerGroupInfo.Index.PadLeft(2, "0"c) & Space(1)
-			Case DataObjectV613.Device.UserAuth.Parameter.CEnumDefine.ESimpleServerGroupItem.No_Name
+			Case IT5Ph42Plugin.Utility.CAuthSimpleServerGroupInfo.ESimpleServerGroupItem.No_Name
 				Return m_ParameterInfo.GetSimpleServerGroupName(objSimpleServerGroupInfo)
-			Case DataObjectV613.Device.UserAuth.Parameter.CEnumDefine.ESimpleServerGroupItem.No_ConnectSetting
+			Case IT5Ph42Plugin.Utility.CAuthSimpleServerGroupInfo.ESimpleServerGroupItem.No_ConnectSetting
 				Return m_ParameterInfo.GetSimpleServerGroupConnectSetting(objSimpleServerGroupInfo)
 			Case Else
 				Return String.Empty
@@ -120,7 +120,7 @@ Public Class MfpSimpleServerGroupInfo
 			' Rows come from the working copy in DeviceData, never from the DeviceDataB02 data.
 			For Each objSimpleServerGroupInfo In m_DeviceInfo.DeviceData.Authentication.AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList
 
-				Dim objLitItem As ListViewItem = .Items.Add(GetItemData(objSimpleServerGroupInfo, GUI.Utility.CEnumDefine.ESimpleServerGroupItem.No_EditStatus), Setting.Authentication.UserControl.UCtlIconListAuth.GetImageIndex(objSimpleServerGroupInfo.EditFlag))
+				Dim objLitItem As ListViewItem = .Items.Add(GetItemData(objSimpleServerGroupInfo, IT5Ph42Plugin.Utility.CAuthSimpleServerGroupInfo.ESimpleServerGroupItem.No_EditStatus), Setting.Authentication.UserControl.UCtlIconListAuth.GetImageIndex(objSimpleServerGroupInfo.EditFlag))
 				' Column 0 is always the edit status in the item text, so only columns from 1 on
 				' become subitems, and hidden columns add none.
 				For intColumnIndex As Integer = 1 To m_ParameterInfo.SimpleServerGroupInfoListColumn.Count - 1
@@ -169,7 +169,7 @@ Public Class MfpSimpleServerGroupInfo
 
 		With objListViewItem.SubItems
 			Dim intSubItemIndex As Integer = 0
-			.Item(intSubItemIndex).Text = GetItemData(objSimpleServerGroupInfo, GUI.Utility.CEnumDefine.ESimpleServerGroupItem.No_EditStatus)
+			.Item(intSubItemIndex).Text = GetItemData(objSimpleServerGroupInfo, IT5Ph42Plugin.Utility.CAuthSimpleServerGroupInfo.ESimpleServerGroupItem.No_EditStatus)
 			For intColumnIndex As Integer = 1 To m_ParameterInfo.SimpleServerGroupInfoListColumn.Count - 1
 				If m_ParameterInfo.SimpleServerGroupInfoListColumn(intColumnIndex).ColumnVisible Then
 					' Subitems exist only for visible columns, so this counter must skip hidden
@@ -394,15 +394,12 @@ Public Class MfpSimpleServerGroupInfo
 			For intRowIndex As Integer = 0 To lstTitle.SelectedItems.Count - 1
 				With SelectedObject(intRowIndex)
 					Select Case .EditFlag
-                        ' Existing entries become Delete. New entries, and entries already
-                        ' reserved for deletion, become Create_Delete. Any other flag is left
-                        ' unchanged.
-                        Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Edit, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.None
-                            .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete
-                        Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Create
-                            .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Create_Delete
-                        Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.DeleteReserved, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Edit_Delete_Reserve
-                            .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Create_Delete
+                        ' Existing entries become Deleted. New entries become NotRegistered.
+                        ' Any other flag is left unchanged.
+                        Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
+                            .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
+                        Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
+                            .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 					End Select
 
 					' プロパティを新規登録時データに設定
@@ -467,8 +464,8 @@ Public Class MfpSimpleServerGroupInfo
 	End Sub
 
 	Private Sub DialogToObject(ByRef objSimpleServerGroupInfo As DataObjectV613.Device.UserAuth.Parameter.CSimpleServerGroupInfo, ByVal intObjectIndex As Integer)
-		' The flag is read from the loaded entry, not the current one, so an entry loaded as None
-		' becomes Edit however many times it is edited.
+		' The flag is read from the loaded entry, not the current one, so an entry loaded as
+		' Registered becomes Modified however many times it is edited.
 		Dim _ENUM_EDIT_FLAG As DataObjectV613.Device.Common.CEnumDefine.EEditFlag = GetOriginalInfo(intObjectIndex).EditFlag
 		' When the result matches the loaded entry, the loaded flag is restored so the row no
 		' longer shows as changed.
@@ -478,13 +475,13 @@ Public Class MfpSimpleServerGroupInfo
 		Else
             '編集されている場合は_ENUM_EDIT_FLAGを操作する
             Select Case _ENUM_EDIT_FLAG
-            ' Only None and Create_Delete change here. A changed entry with any other loaded flag
-            ' keeps the flag set in the dialog.
-            Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.None
-                objSimpleServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Edit
+            ' Only Registered and NotRegistered change here. A changed entry with any other loaded
+            ' flag keeps the flag set in the dialog.
+            Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
+                objSimpleServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
                 objSimpleServerGroupInfo.IsEntryInfo = True
-            Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Create_Delete
-                objSimpleServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Create
+            Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                objSimpleServerGroupInfo.EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
                 objSimpleServerGroupInfo.IsEntryInfo = True
             End Select
 		End If
