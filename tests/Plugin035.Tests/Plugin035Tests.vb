@@ -296,6 +296,33 @@ Public Class Plugin035Tests
     End Sub
 
     <Fact>
+    Public Sub ServerGroupEditedOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim page As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AuthServerGroupInfo, "MfpServerGroupInfo")
+        Dim list As ListView = Find(Of ListView)(page, "lstServerGroupInfo")
+        Assert.Equal("Head office", list.Items(0).SubItems(2).Text)
+        list.SelectedItems.Clear()
+        list.Items(0).Selected = True
+        Assert.Equal({"FEditServerGroup"}, Answering(Sub() Find(Of Button)(page, "btnEdit_AcsD").PerformClick(),
+                                                     Sub(dialog) Find(Of TextBox)(dialog, "txtServerGroupName").Text = "Main office"))
+        list.SelectedItems.Clear()
+        list.Items(1).Selected = True
+        Answering(Sub() Find(Of Button)(page, "btnEdit_AcsD").PerformClick(),
+                  Sub(dialog)
+                      Find(Of TextBox)(dialog, "txtServerGroupName").Text = "Branch"
+                      Find(Of ComboBox)(dialog, "cmbServerSelect1").SelectedValue = "2"
+                      Find(Of RadioButton)(dialog, "rdoRoundRobinDisable").Checked = True
+                  End Sub)
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Dim groups As List(Of Parameter.CServerGroupInfo) = reopened.TargetDevice.DeviceData.Authentication.AuthSetting.ServerGroupSetting.ServerGroupInfoList.Cast(Of Parameter.CServerGroupInfo).ToList()
+        Assert.Equal({"Main office", "Branch"}, groups.Select(Function(g) g.ServerGroupName))
+        Assert.Equal({"1", "2"}, groups.Select(Function(g) g.ServerSelect1))
+        Assert.Equal("RoundRobinDisable", groups(1).ServerGroupConnectSetting)
+    End Sub
+
+    <Fact>
     Public Sub LocalFileExportedFromTheWindowSavedAndOpenedAgainGivesTheSameData()
         Dim plugin As CDenebRENNEVOPh10Plugin = NewPlugin()
         Dim view As FDeviceView = Open(plugin)

@@ -219,7 +219,7 @@ Namespace GUI.Main
         Private Shared Function HasView(ByVal nodeType As NodeType) As Boolean
             Select Case nodeType
                 Case NodeType.DeviceSystemType, NodeType.DeviceCounterType, NodeType.BoxList, NodeType.AddressSpeedDialType, NodeType.AddressProgramType, NodeType.AuthUserType, NodeType.AuthAccountType, _
-                     NodeType.AddressTitleType, NodeType.AddressPrefixSuffixType, NodeType.AddressPageName
+                     NodeType.AddressTitleType, NodeType.AddressPrefixSuffixType, NodeType.AddressPageName, NodeType.AuthServerGroupInfo
                     Return True
             End Select
             Return False
@@ -249,6 +249,8 @@ Namespace GUI.Main
                     Return New MdiChild.AuthSetting.MfpUserSetting(info, device, m_ParameterInfo)
                 Case NodeType.AuthAccountType
                     Return New MdiChild.AuthSetting.MfpTrackSetting(info, device, m_ParameterInfo)
+                Case NodeType.AuthServerGroupInfo
+                    Return New MdiChild.AuthSetting.MfpServerGroupInfo(info, device, m_ParameterInfo)
             End Select
             Return Nothing
         End Function

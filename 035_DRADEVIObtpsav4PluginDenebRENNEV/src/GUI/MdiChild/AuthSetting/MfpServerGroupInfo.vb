@@ -392,17 +392,14 @@ Namespace GUI.MdiChild.AuthSetting
             For intIndex = 0 To lstServerGroupInfo.SelectedItems.Count - 1
                 ' サーバーグループを削除
                 objServerGroupInfo = SelectedObject(intIndex)
-                ' Groups that were already saved become EDeletedItem. Groups that were added but
-                ' never saved go back to ENewData. Any other flag is left as it is.
+                ' Groups that were already saved become Deleted. Groups that were added but
+                ' never saved go back to NotRegistered. Any other flag is left as it is.
                 Select Case objServerGroupInfo.EditFlag
-                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ENoEditing, _
-                        DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EEditedItem
-                        objServerGroupInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EDeletedItem
-                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EAddedItem
-                        objServerGroupInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ENewData
-                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ENewDataEdited, _
-                        DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ENewDataAdded
-                        objServerGroupInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ENewData
+                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                        DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
+                        objServerGroupInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
+                        objServerGroupInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
 
                 ''カスタマイズ(「既定」をセットする) 2010.08.04 16:25～2010.08.04 19:30 s
@@ -537,17 +534,17 @@ Namespace GUI.MdiChild.AuthSetting
             Dim editflag As DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag
             editflag = GetOriginalInfo(intObjectIndex).EditFlag
             ' An unchanged group gets its original flag back. A changed group whose original flag
-            ' was ENewData becomes EAddedItem, and one that was EDeletedItem becomes EEditedItem;
+            ' was NotRegistered becomes Appended, and one that was Deleted becomes Modified;
             ' both are marked as registered. Any other flag keeps the value set by the dialog.
             If objServerGeoupInfo.Equals(GetOriginalInfo(intObjectIndex)) Then
                 objServerGeoupInfo.EditFlag = editflag
             Else
                 Select Case editflag
-                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ENewData
-                        objServerGeoupInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EAddedItem
+                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                        objServerGeoupInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                         objServerGeoupInfo.IsEntryInfo = True
-                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EDeletedItem
-                        objServerGeoupInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EEditedItem
+                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                        objServerGeoupInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                         objServerGeoupInfo.IsEntryInfo = True
                 End Select
             End If
@@ -671,29 +668,29 @@ Namespace GUI.MdiChild.AuthSetting
                 objServerGroupInfo = objServerSetting.ServerGroupInfoList.Item(intIndex)
                 Select Case objServerGroupInfo.EditFlag
 
-                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EEditedItem
+                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                         '変更した個所は、常に修正中とする。
                         ' 元々がの場合は元々へ戻ることを許す
 
                         'かつ　他にも動かして　元々の位置へ戻った場合はキャンセル
                         If intIndex = defaultNumber Or intIndex = originalDefaultNumber Then
                             If defaultNumber <> originalDefaultNumber Then
-                                objServerGroupInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ENoEditing
+                                objServerGroupInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                             End If
                         End If
 
-                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ENoEditing
-                        ' An unedited group that matches its original is marked EEditedItem when
+                    Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                        ' An unedited group that matches its original is marked Modified when
                         ' the default has not moved, or when it sits at neither default position.
                         If defaultNumber = originalDefaultNumber Then
                             '元の位置が変更なしの場合に、修正中となる。
                             If objServerSetting.ServerGroupInfoList.Item(intIndex).Equals(objOriginalServerSetting.ServerGroupInfoList.Item(intIndex)) Then
-                                objServerGroupInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EEditedItem
+                                objServerGroupInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                             End If
                         ElseIf Not intIndex = defaultNumber And Not intIndex = originalDefaultNumber Then
                             '元の位置かつ修正先のデフォルト位置でない場合
                             If objServerSetting.ServerGroupInfoList.Item(intIndex).Equals(objOriginalServerSetting.ServerGroupInfoList.Item(intIndex)) Then
-                                objServerGroupInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EEditedItem
+                                objServerGroupInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                             End If
                         End If
 

@@ -1,8 +1,16 @@
 ' Written for plug-in 176, which holds the server-group pages (MfpServerGroupInfo, MfpICCServerGroupInfo) but no part
 ' holds their editors: the shortest form the pages call (the group to edit, shown as a dialog), over the choices and
-' checks of Utility.CServerGroupInfo (FEditIccServerGroup: Utility.CAuthICCServerGroupInfo).
+' checks of Utility.CServerGroupInfo (FEditIccServerGroup: Utility.CAuthICCServerGroupInfo). Plug-in 035 compiles
+' FEditServerGroup too, with DENEBRENNEVOPH10PLUGIN defined: its names and device data are V7.1's (MfpData).
+#If DENEBRENNEVOPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#End If
 
 Namespace GUI.Setting.Authentication.AuthServer
     ''' <summary>
@@ -26,7 +34,7 @@ Namespace GUI.Setting.Authentication.AuthServer
         Friend btnCancel As New Button With {.Name = "btnCancel", .Text = "Cancel", .Left = 272, .Top = 148, .Width = 88, .DialogResult = DialogResult.Cancel}
 
         Protected myParameterInfo As CParameterInfo
-        Protected myDeviceInfo As DataObjectV613.CDevice
+        Protected myDeviceInfo As MfpData.CDevice
         ''' <summary>The group edited, of either kind: both have the members read here.</summary>
         Protected myEditGroup As Object
 
@@ -39,7 +47,7 @@ Namespace GUI.Setting.Authentication.AuthServer
             End Set
         End Property
 
-        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV613.CDevice)
+        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As MfpData.CDevice)
             myParameterInfo = _ParameterInfo
             myDeviceInfo = _DeviceInfo
             Me.Name = Me.GetType().Name
@@ -82,6 +90,10 @@ Namespace GUI.Setting.Authentication.AuthServer
             objGroup.ServerSelect1 = If(cmbServerSelect1.SelectedValue Is Nothing, "", CStr(cmbServerSelect1.SelectedValue))
             objGroup.ServerSelect2 = If(cmbServerSelect2.SelectedValue Is Nothing, "0", CStr(cmbServerSelect2.SelectedValue))
             objGroup.ServerGroupConnectSetting = If(rdoRoundRobinEnable.Checked, CServerGroupInfo.ServerGroupConnectSetting_RoundRobinEnable, CServerGroupInfo.ServerGroupConnectSetting_RoundRobinDisable)
+#If DENEBRENNEVOPH10PLUGIN Then
+            ' 035's page leaves a registered group's flag to the editor (it marks only empty and deleted ones).
+            If objGroup.EditFlag = MfpData.Device.Common.CEnumDefine.EEditFlag.Registered Then objGroup.EditFlag = MfpData.Device.Common.CEnumDefine.EEditFlag.Modified
+#End If
             Dim strErrorResource As String = ""
             If Not Validator(objGroup, strErrorResource) Then
                 Call New CMessageBox(myParameterInfo.MessageBoxTitle).ShowErrorMsg(Me, strErrorResource)
