@@ -373,6 +373,24 @@ Public Class Plugin038Tests
     End Sub
 
     <Fact>
+    Public Sub AuthServerEditedOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim serverView As Form = ShowFunction(view, CGartaLiaTypes.FunctionTreeNodeType.AuthModeServerType, "MfpServerSetting")
+        Dim rows As ListView = Find(Of ListView)(serverView, "lstTitle")
+        rows.SelectedItems.Clear()
+        rows.Items(0).Selected = True
+        Assert.Equal({"FEditLDAP"}, Answering(Sub() Find(Of Button)(serverView, "btnEdit_AcsD").PerformClick(),
+                                              Sub(dialog)
+                                                  Find(Of TextBox)(dialog, "txtServerName").Text = "ldap2"
+                                                  Find(Of TextBox)(dialog, "txtServerAddress").Text = "ldap2.psa.test"
+                                              End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim server = Open(NewPlugin()).TargetDevice.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(0)
+        Assert.Equal({"ldap2", "ldap2.psa.test"}, {server.ServerName, server.LdapServerInfo.ServerAddress})
+    End Sub
+
+    <Fact>
     Public Sub AFileThatIsNoCertificateIsRefusedByTheSMimeButton()
         ' The e-mail page of a program key, as the key's editor sets it up: no certificate yet.
         Dim page As New GUI.Setting.Address.UserControl.UCtlEmail

@@ -125,6 +125,16 @@ Namespace Library
         End Sub
 
         ''' <summary>
+        ''' Fills a combo or list box with a list of CComboBoxListItem: each shows its DisplayMember
+        ''' and stands for its ValueMember.
+        ''' </summary>
+        Public Shared Sub SetComboBoxItem(ByVal target As ListControl, ByVal itemList As ArrayList)
+            target.DataSource = itemList
+            target.DisplayMember = "DisplayMember"
+            target.ValueMember = "ValueMember"
+        End Sub
+
+        ''' <summary>
         ''' Opens the window's help topic, when the help file exists.
         ''' </summary>
         Public Shared Sub DoShowHelp(ByVal target As Form, ByVal objHelpProvider As HelpProvider)

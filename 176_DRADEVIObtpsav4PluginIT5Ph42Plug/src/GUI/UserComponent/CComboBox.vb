@@ -1,8 +1,11 @@
 Option Strict Off
 Option Explicit On 
 Imports System.Windows.Forms
-' Plug-in 035 compiles this file too, with DENEBRENNEVOPH10PLUGIN defined.
-#If DENEBRENNEVOPH10PLUGIN Then
+' Plug-ins 035 and 038 compile this file too, with DENEBRENNEVOPH10PLUGIN or GARTALIA defined.
+#If GARTALIA Then
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Define.Objects.Defines.Parameter
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Define.Objects.Defines.Parameter
 #Else

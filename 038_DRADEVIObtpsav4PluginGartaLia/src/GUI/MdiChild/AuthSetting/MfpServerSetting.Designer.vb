@@ -31,7 +31,7 @@ Partial Class MfpServerSetting
     Friend WithEvents lstTitle As System.Windows.Forms.ListView
     Friend WithEvents pnlEnableSetting As System.Windows.Forms.Panel
     Friend WithEvents grpEnableSetting As System.Windows.Forms.GroupBox
-    Friend WithEvents clbFunctionPermission As DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.MdiChild.AuthSetting.UserControl.UCtlCheckList
+    Friend WithEvents clbFunctionPermission As DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.Setting.Authentication.UserControl.UCtlCheckList
     Friend WithEvents lblAddressManualInput As System.Windows.Forms.Label
     Friend WithEvents cmbAddressManualInput As System.Windows.Forms.ComboBox
     Friend WithEvents ctlIconList As DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.Setting.Authentication.UserControl.UCtlIconListAuth
@@ -62,7 +62,7 @@ Partial Class MfpServerSetting
         Me.grpEnableSetting = New System.Windows.Forms.GroupBox
         Me.lblAddressManualInput = New System.Windows.Forms.Label
         Me.cmbAddressManualInput = New System.Windows.Forms.ComboBox
-        Me.clbFunctionPermission = New DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.MdiChild.AuthSetting.UserControl.UCtlCheckList
+        Me.clbFunctionPermission = New DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.Setting.Authentication.UserControl.UCtlCheckList
         Me.lblTextDefault = New System.Windows.Forms.Label
         Me.lblText = New System.Windows.Forms.Label
         Me.pnlButton.SuspendLayout()

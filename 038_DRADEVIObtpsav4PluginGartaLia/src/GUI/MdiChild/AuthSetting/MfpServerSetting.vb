@@ -656,12 +656,10 @@ Namespace GUI.MdiChild.AuthSetting
 
                 ' 編集フラグ更新
                 Select Case objAuthenticationServerInfo.EditFlag
-                    Case EEditFlag.None, EEditFlag.NoEntry
-                        objAuthenticationServerInfo.EditFlag = EEditFlag.DeleteAdd
-                    Case EEditFlag.AddedData
-                        objAuthenticationServerInfo.EditFlag = EEditFlag.DeleteDrop
-                    Case EEditFlag.ModifiedData, EEditFlag.DeletedData
-                        objAuthenticationServerInfo.EditFlag = EEditFlag.DeleteDrop
+                    Case EEditFlag.Modified, EEditFlag.Registered
+                        objAuthenticationServerInfo.EditFlag = EEditFlag.Deleted
+                    Case EEditFlag.Appended
+                        objAuthenticationServerInfo.EditFlag = EEditFlag.NotRegistered
                 End Select
 
                 'デフォルト値の場合は次の値を設定する
@@ -772,11 +770,11 @@ Namespace GUI.MdiChild.AuthSetting
 
         ''' <summary>
         ''' Re-derives row flags after the default server changes. Rows at the old and new default
-        ''' positions count as changed, so NoEntry there becomes None. Any other None row that
-        ''' Equals its DeviceDataB02 row goes back to NoEntry. When the default is back at its
-        ''' original position, that position is no longer exempt. AddedData and all other flags are
+        ''' positions count as changed, so Registered there becomes Modified. Any other Modified row that
+        ''' Equals its DeviceDataB02 row goes back to Registered. When the default is back at its
+        ''' original position, that position is no longer exempt. Appended and all other flags are
         ''' left alone. Example: original DefaultServerNumber 1 and new 3 give positions 0 and 2. An
-        ''' unchanged None row at position 1 becomes NoEntry, while positions 0 and 2 keep None.
+        ''' unchanged Modified row at position 1 becomes Registered, while positions 0 and 2 keep Modified.
         ''' </summary>
         Private Sub SetServerSettingListEditFlag(ByVal objServerSetting As CServerSetting, _
                             ByVal objOriginalServerSetting As CServerSetting)
@@ -792,26 +790,26 @@ Namespace GUI.MdiChild.AuthSetting
                 'Mod Start 2005/07/19
                 With objServerSetting.AuthenticationServerInfoList(intIndex)
                     Select Case .EditFlag
-                        Case EEditFlag.AddedData
+                        Case EEditFlag.Appended
                             '追加データならば変更なし
-                        Case EEditFlag.NoEntry
+                        Case EEditFlag.Registered
                             'Defaultのデータを変更
                             If intIndex = intSkipIndex Or _
                                 intIndex = intOriginalIndex Then
-                                .EditFlag = EEditFlag.None
+                                .EditFlag = EEditFlag.Modified
                             End If
-                        Case EEditFlag.None
+                        Case EEditFlag.Modified
                             'Defaultのデータである場合
                             If intSkipIndex = intOriginalIndex Then
                                 If objServerSetting.AuthenticationServerInfoList(intIndex).Equals(objOriginalServerSetting.AuthenticationServerInfoList(intIndex)) Then
-                                    .EditFlag = EEditFlag.NoEntry
+                                    .EditFlag = EEditFlag.Registered
                                 End If
                             Else
                                 'Defaultでない場合
                                 If (Not intIndex = intSkipIndex) And _
                                     (Not intIndex = intOriginalIndex) Then
                                     If objServerSetting.AuthenticationServerInfoList(intIndex).Equals(objOriginalServerSetting.AuthenticationServerInfoList(intIndex)) Then
-                                        .EditFlag = EEditFlag.NoEntry
+                                        .EditFlag = EEditFlag.Registered
                                     End If
                                 End If
                             End If
@@ -850,11 +848,11 @@ Namespace GUI.MdiChild.AuthSetting
             'Mod 20051212
             Dim frm As New GUI.Setting.Authentication.AuthServer.FSelectMode(m_ParameterInfo, m_DeviceInfo)
 
-            ' A row marked DeleteAdd or DeleteDrop first gets a server type from FSelectMode,
+            ' A row marked Deleted or NotRegistered first gets a server type from FSelectMode,
             ' which is offered with ActiveDirectory. Cancelling there leaves without opening the
             ' edit dialog.
             Select Case Me.GetObject(intListViewObjectIndex).EditFlag
-                Case EEditFlag.DeleteAdd, EEditFlag.DeleteDrop
+                Case EEditFlag.Deleted, EEditFlag.NotRegistered
 
                     Try
                         frm.AuthServerType = "ActiveDirectory"
@@ -1026,8 +1024,8 @@ Namespace GUI.MdiChild.AuthSetting
 
         ''' <summary>
         ''' Sets the edited row's flag from the DeviceDataB02 row at the same position. If the edit
-        ''' differs from it, an original NoEntry becomes None and an original DeleteDrop becomes
-        ''' AddedData; other flags keep whatever the dialog left. If the edit matches it, the
+        ''' differs from it, an original Registered becomes Modified and an original NotRegistered becomes
+        ''' Appended; other flags keep whatever the dialog left. If the edit matches it, the
         ''' original flag comes back, so undoing every change in the dialog also undoes the flag.
         ''' The result then replaces the working row.
         ''' </summary>
@@ -1038,11 +1036,11 @@ Namespace GUI.MdiChild.AuthSetting
             If Not objAuthenticationServerInfo.Equals(GetOriginalInfo(intObjectIndex)) Then
                 'オリジナルとの比較で差分アリ
                 Select Case intEditFlag
-                    Case EEditFlag.NoEntry
-                        objAuthenticationServerInfo.EditFlag = EEditFlag.None
-                    Case EEditFlag.DeleteDrop
-                        '消去済みの場合はModifiedDataではない
-                        objAuthenticationServerInfo.EditFlag = EEditFlag.AddedData
+                    Case EEditFlag.Registered
+                        objAuthenticationServerInfo.EditFlag = EEditFlag.Modified
+                    Case EEditFlag.NotRegistered
+                        '消去済みの場合はModifiedではない
+                        objAuthenticationServerInfo.EditFlag = EEditFlag.Appended
                     Case Else
                 End Select
 

@@ -6,6 +6,9 @@
 #If PELMEDOR Then
 Imports ServerInfo = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.Parameter.CAuthenticationServerInfo
 Imports DeviceInfo = DRADEVIO.bt.psa.v4.DataObjectV62.CDevice
+#ElseIf GARTALIA Then
+Imports ServerInfo = DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.Parameter.CAuthenticationServerInfo
+Imports DeviceInfo = DRADEVIO.bt.psa.v4.DataObjectV42.CDevice
 #Else
 Imports ServerInfo = DRADEVIO.bt.psa.v4.DataObjectV41.Device.UserAuth.Parameter.CAuthenticationServerInfo
 Imports DeviceInfo = DRADEVIO.bt.psa.v4.DataObjectV41.CDevice

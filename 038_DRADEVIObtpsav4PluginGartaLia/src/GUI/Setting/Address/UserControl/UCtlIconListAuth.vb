@@ -37,5 +37,9 @@ Public Class UCtlIconListAuth
         Return GetImageIndex(objUserInfo.EditFlag)
     End Function
 
+    Public Shared Function GetImageIndex(ByVal objAuthenticationServerInfo As DataObjectV42.Device.UserAuth.Parameter.CAuthenticationServerInfo) As Integer
+        Return GetImageIndex(objAuthenticationServerInfo.EditFlag)
+    End Function
+
 End Class
 End Namespace
