@@ -236,6 +236,9 @@ Public Class Plugin174Tests
         Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, exported, CryptoKey))
 
         Assert.True(plugin.SaveLocalFile(exported, CryptoKey, Path.Combine(m_Folder, "saved.dat"), CryptoKey))
+        ' A device of another model (another plug-in's file) refuses it.
+        plugin.TargetDeviceManagementInfo.SysObjectId &= ".9"
+        Assert.False(plugin.SaveLocalFile(exported, CryptoKey, Path.Combine(m_Folder, "other.dat"), CryptoKey))
         Dim opened As FDeviceView = Open(NewPlugin("saved.dat"))
         Assert.Equal({"Sales", "Service desk", "Accounts"}, Registered(opened.TargetDevice.DeviceData.Address.AbbrCollection))
         Assert.Equal({"alice", "bob"}, opened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName))

@@ -36,7 +36,7 @@ Public Class CLocalFileConctol
                 Return False
             End If
 
-            If container.FileHeader.FileFormatVersion.Equals("4.0") Then
+            If container.FileHeader.FileFormatVersion.Equals("4.0") AndAlso container.FileHeader.SysObjectID = _DeviceManagementInfo.SysObjectId Then
                 Return CBackupDataFactory.SaveWithCryptoTo(container, saveFileName, saveCryptoKey)
             End If
             Return False

@@ -32,9 +32,9 @@ Namespace MainControl
                 If resultTmp Is Nothing Then
                     resultBool = False
                 Else
-                    ' Only a header version of exactly "4.0" is written again. Any other version
-                    ' returns False without writing.
-                    If resultTmp.FileHeader.FileFormatVersion.Equals("4.0") Then
+                    ' Only a header version of exactly "4.0" of the device's model is written again. Any
+                    ' other version or model (another plug-in's file) returns False without writing.
+                    If resultTmp.FileHeader.FileFormatVersion.Equals("4.0") AndAlso resultTmp.FileHeader.SysObjectID = _DeviceManagementInfo.SysObjectId Then
                         resultBool = v4.BackupV401.CBackupDataFactory.SaveWithCryptoTo(resultTmp, saveFileName, saveCryptoKey)
                     Else
                         resultBool = False

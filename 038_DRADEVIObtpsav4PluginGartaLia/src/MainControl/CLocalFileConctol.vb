@@ -23,7 +23,7 @@ Namespace MainControl
                 _BackupContainer = psa.v4.BackupV42.CBackupDataFactory.LoadFromFileWithCrypto(loadFilename, loadCryptoKey)
                 If _BackupContainer Is Nothing Then
                     retValue = False
-                ElseIf _BackupContainer.FileHeader.FileFormatVersion.Equals("4.0") Then
+                ElseIf _BackupContainer.FileHeader.FileFormatVersion.Equals("4.0") AndAlso _BackupContainer.FileHeader.SysObjectID = _DeviceManagementInfo.SysObjectId Then
                     retValue = psa.v4.BackupV42.CBackupDataFactory.SaveWithCryptoTo(_BackupContainer, saveFileName, saveCryptoKey)
                 Else
                     retValue = False

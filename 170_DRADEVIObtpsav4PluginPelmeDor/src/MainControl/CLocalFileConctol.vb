@@ -42,8 +42,8 @@ Namespace MainControl
                     _backupContainer.MfpDataList(0).IntegratedMfpData.Device.DeviceDataB02.Authentication.AuthSetting.AuthMode.DefaultAuthType = "Device"
                 End If
 
-                ' Any other version returns False after the edits above, so nothing is written.
-                If _backupContainer.FileHeader.FileFormatVersion.Equals("4.0") = True Then
+                ' Any other version or model (another plug-in's file) returns False after the edits above, so nothing is written.
+                If _backupContainer.FileHeader.FileFormatVersion.Equals("4.0") = True AndAlso _backupContainer.FileHeader.SysObjectID = _DeviceManagementInfo.SysObjectId Then
                     retFlag = CBackupDataFactory.SaveWithCryptoTo(_backupContainer, saveFileName, saveCryptoKey)
                 Else
                     retFlag = False

@@ -47,8 +47,8 @@ Partial Public Class CLocalFileConctol
             End If
 
             ' The settings above were changed only in memory, so for any format version other than
-            ' "4.0" nothing is written.
-            If (FileContainer.FileHeader.FileFormatVersion.Equals("4.0")) Then
+            ' "4.0" or another model than the device's (another plug-in's file) nothing is written.
+            If (FileContainer.FileHeader.FileFormatVersion.Equals("4.0") AndAlso FileContainer.FileHeader.SysObjectID = _DeviceManagementInfo.SysObjectId) Then
                 Return CBackupDataFactory.SaveWithCryptoTo(FileContainer, saveFileName, saveCryptoKey)
             Else
                 Return False

@@ -36,11 +36,11 @@ Public Class CLocalFileConctol
             End If
 
             'Version Check
-            If cc.FileHeader.FileFormatVersion.Equals("4.0") = True Then
+            If cc.FileHeader.FileFormatVersion.Equals("4.0") = True AndAlso cc.FileHeader.SysObjectID = _DeviceManagementInfo.SysObjectId Then
                 Return CBackupDataFactory.SaveWithCryptoTo(cc, saveFileName, saveCryptoKey)
             End If
 
-            ' A file with any format version other than "4.0" is not written, and the call returns
+            ' A file with any format version other than "4.0" or another model (another plug-in's file) is not written, and the call returns
             ' False.
             Return False
         End If

@@ -41,9 +41,9 @@ Namespace MainControl
                     Return False
                 End If
 
-                ' Only files whose header says format "4.0" are re-saved. Any other version
-                ' returns False, and nothing is written.
-                If container.FileHeader.FileFormatVersion.Equals("4.0") Then
+                ' Only files whose header says format "4.0" and the device's model are re-saved. Any
+                ' other version or model (another plug-in's file) returns False, and nothing is written.
+                If container.FileHeader.FileFormatVersion.Equals("4.0") AndAlso container.FileHeader.SysObjectID = _DeviceManagementInfo.SysObjectId Then
                     '保存
                     ret = v4.BackupV34.CBackupDataFactory.SaveWithCryptoTo(container, saveFileName, saveCryptoKey)
                 Else

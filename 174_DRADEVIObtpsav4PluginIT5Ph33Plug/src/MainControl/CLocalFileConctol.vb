@@ -50,9 +50,9 @@ Namespace MainControl
                 End If
 
                 '【 Local File Open対応 】　Start
-                If container.FileHeader.FileFormatVersion.Equals("4.0") Then
-                    ' The edits above exist only in memory; for any other version nothing is
-                    ' written.
+                If container.FileHeader.FileFormatVersion.Equals("4.0") AndAlso container.FileHeader.SysObjectID = _DeviceManagementInfo.SysObjectId Then
+                    ' The edits above exist only in memory; for any other version or model
+                    ' (another plug-in's file) nothing is written.
                     Return BackupV67.CBackupDataFactory.SaveWithCryptoTo(container, saveFileName, saveCryptoKey)
                 Else
                     Return False

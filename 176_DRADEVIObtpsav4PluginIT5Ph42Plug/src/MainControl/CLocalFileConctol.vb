@@ -63,10 +63,10 @@ Namespace MainControl
                         cbp.MfpDataList(0).IntegratedMfpData.Device.DeviceDataB02VLAN.Authentication.AuthSetting.AuthMode.DefaultAuthType = "Device"
                     End If
                 End If
-                ' Only a container whose FileFormatVersion is exactly "4.0" is written. Any other
-                ' version returns False, nothing is saved, and the changes made above stay in
+                ' Only a container whose FileFormatVersion is exactly "4.0", of the device's model, is written.
+                ' Any other version or model (another plug-in's file) returns False, nothing is saved, and the changes made above stay in
                 ' memory only.
-                If cbp.FileHeader.FileFormatVersion.Equals("4.0") Then
+                If cbp.FileHeader.FileFormatVersion.Equals("4.0") AndAlso cbp.FileHeader.SysObjectID = _DeviceManagementInfo.SysObjectId Then
                     Dim result As Boolean = CBackupDataFactory.SaveWithCryptoTo(cbp, saveFileName, saveCryptoKey)
                     Return result
                 Else
