@@ -99,9 +99,9 @@ Public Class BiometricTests
         Dim again As IJoumonForm = LoadJoumonForm()
         again.StoredTemplateList.Add(first.CapturedStoreTemplate)
         Assert.Equal(DialogResult.Cancel, Enrol(again, 3))
-        Assert.Equal({"NG: duplicate"}, m_Messages)
+        Assert.Equal({"This finger is already registered."}, m_Messages)
         ' The three captures are to be taken again.
-        Assert.Equal({"Start", "-", "-"}, Rows(again))
+        Assert.Equal({"Ready", "-", "-"}, Rows(again))
         Assert.Null(again.CapturedStoreTemplate)
     End Sub
 
@@ -109,7 +109,7 @@ Public Class BiometricTests
     Public Sub AFailedCaptureMarksItsRowForRestart()
         Dim dialog As IJoumonForm = LoadJoumonForm()
         Assert.Equal(DialogResult.Cancel, Enrol(dialog, 1))
-        Assert.Equal({"Restart", "-", "-"}, Rows(dialog))
+        Assert.Equal({"Read again", "-", "-"}, Rows(dialog))
         Assert.Equal("Not registered", Find(Of Label)(DirectCast(dialog, Form), "lblResultStatus").Text)
         Assert.Null(dialog.CapturedStoreTemplate)
     End Sub
