@@ -64,21 +64,25 @@ Namespace GUI.Main
             Next
             Dim data As DataObjectV515s.Device.CDeviceData = Me.TargetDevice.DeviceData
             Dim rows As New List(Of String())
+            Dim columns As String() = {}
             Select Case CType(e.Node.Tag, FunctionTreeNodeType)
                 Case FunctionTreeNodeType.AddressSpeedDialType
+                    columns = {Library.CResource.GetResource("ListColumn_DialNo"), Library.CResource.GetResource("ListColumn_DialName")}
                     For Each abbr As DataObjectV515s.Device.Address.CAbbr In data.Address.AbbrCollection
                         If Not String.IsNullOrEmpty(abbr.Name) Then rows.Add({abbr.AbbrNo, abbr.Name})
                     Next
                 Case FunctionTreeNodeType.AuthUserType
+                    columns = {Library.CResource.GetResource("ListColumn_UserName")}
                     For Each user As DataObjectV515s.Device.UserAuth.CUserInfo In data.Authentication.UserCollection
                         rows.Add({user.AuthUserSetting.UserName})
                     Next
                 Case FunctionTreeNodeType.AuthAccountType
+                    columns = {Library.CResource.GetResource("ListColumn_TrackName")}
                     For Each track As DataObjectV515s.Device.UserAuth.CTrackInfo In data.Authentication.TrackCollection
                         rows.Add({track.TrackSetting.TrackName})
                     Next
             End Select
-            Dim list As New MdiChild.FDataList(e.Node.Text, rows)
+            Dim list As New MdiChild.FDataList(e.Node.Text, columns, rows)
             list.MdiParent = Me
             list.Show()
         End Sub

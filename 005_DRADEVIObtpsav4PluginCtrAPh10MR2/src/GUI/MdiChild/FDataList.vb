@@ -8,14 +8,15 @@ Namespace GUI.MdiChild
 
         Friend lstData As New ListView With {.Name = "lstData", .Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True}
 
-        Public Sub New(ByVal title As String, ByVal rows As IEnumerable(Of String()))
+        Public Sub New(ByVal title As String, ByVal columns As String(), ByVal rows As IEnumerable(Of String()))
             Me.Name = "FDataList"
             Me.Text = title
             Me.WindowState = FormWindowState.Maximized
-            lstData.Columns.Add(title, 300)
+            For Each column As String In columns
+                lstData.Columns.Add(column, 300)
+            Next
             For Each row As String() In rows
                 lstData.Items.Add(New ListViewItem(row))
-                If lstData.Columns.Count < row.Length Then lstData.Columns.Add("", 300)
             Next
             Me.Controls.Add(lstData)
         End Sub
