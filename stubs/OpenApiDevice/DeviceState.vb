@@ -22,6 +22,8 @@
 '   - a Set that sends one entry's fields without the entry (AppReqSetProgramPageName) changes that
 '     entry of the setting's list whose element has a Key attribute;
 '     with a Max attribute the list takes no entry beyond that many, as a full device refuses it;
+' A request whose NetworkType is NW2 (the device's second network, VLAN) uses the families of
+' /Device/ItemsNW2; a family that it does not hold is the device's, the same for both networks.
 ' A Set that carries a file stores the file with its payload; a Get of the same family whose
 ' fields all match those of a stored file returns the payload and the file.
 ' Login checks the administrator password of the data file, and so does ConfirmAdmin (OpenAPI
@@ -61,13 +63,14 @@ Public Class DeviceState
     Private Const FILEID_LAST As String = "9999"
 
     ''' <summary>Request elements that steer a request and are not stored.</summary>
-    Private Shared ReadOnly ControlElements As String() = {"OperatorInfo", "LockKey", "RequestItem", "CreateCondition", "BackUp", "BackUpPassword", "AllItem"}
+    Private Shared ReadOnly ControlElements As String() = {"OperatorInfo", "LockKey", "RequestItem", "CreateCondition", "BackUp", "BackUpPassword", "AllItem", "NetworkType"}
     ''' <summary>List condition elements that are not entry fields.</summary>
     Private Shared ReadOnly ConditionControls As String() = {"ObtainCondition", "BackUp", "BackUpPassword", "SearchKey", "WellUse"}
 
     Private ReadOnly m_Lock As New Object
     Private ReadOnly m_Data As New XmlDocument
     Private ReadOnly m_Items As XmlElement
+    Private ReadOnly m_ItemsNW2 As XmlElement
     Private ReadOnly m_Sessions As New HashSet(Of String)
     Private m_LockKey As String
     Private ReadOnly m_Files As New List(Of StoredFile)
@@ -82,7 +85,18 @@ Public Class DeviceState
     Public Sub New(ByVal dataFile As String)
         m_Data.Load(dataFile)
         m_Items = CType(m_Data.SelectSingleNode("/Device/Items"), XmlElement)
+        m_ItemsNW2 = CType(m_Data.SelectSingleNode("/Device/ItemsNW2"), XmlElement)
     End Sub
+
+    ''' <summary>The families that answer a message: the second network's for NW2, where they hold the family (a list Set's family without its List).</summary>
+    Private Function ItemsOf(ByVal family As String, ByVal message As XmlElement) As XmlElement
+        Dim entry As String = If(family.EndsWith("List"), family.Substring(0, family.Length - 4), family)
+        If m_ItemsNW2 IsNot Nothing AndAlso message.SelectSingleNode(".//*[local-name()='NetworkType']")?.InnerText = "NW2" _
+           AndAlso m_ItemsNW2.SelectSingleNode("*[local-name()='" & family & "' or local-name()='" & entry & "' or @Wrap='" & family & "' or @List='" & family & "']") IsNot Nothing Then
+            Return m_ItemsNW2
+        End If
+        Return m_Items
+    End Function
 
     Private ReadOnly Property AdminPassword As String
         Get
@@ -190,9 +204,10 @@ Public Class DeviceState
             End If
         Next
 
-        Dim group As XmlElement = m_Items.Item(family)
+        Dim items As XmlElement = ItemsOf(family, message)
+        Dim group As XmlElement = items.Item(family)
         If group Is Nothing Then
-            group = CType(m_Items.SelectSingleNode("*[@Wrap='" & family & "']"), XmlElement)
+            group = CType(items.SelectSingleNode("*[@Wrap='" & family & "']"), XmlElement)
         End If
         If group Is Nothing Then
             Return Fault(NotSupported, family & " is not kept by this device.")
@@ -256,9 +271,10 @@ Public Class DeviceState
             Return New DeviceReply
         End If
 
-        Dim group As XmlElement = m_Items.Item(family)
+        Dim items As XmlElement = ItemsOf(family, message)
+        Dim group As XmlElement = items.Item(family)
         If group Is Nothing AndAlso family.EndsWith("List") Then
-            group = m_Items.Item(family.Substring(0, family.Length - 4))
+            group = items.Item(family.Substring(0, family.Length - 4))
             For Each list As XmlElement In payload.ToArray()
                 For Each child As XmlNode In list.ChildNodes
                     If child.NodeType = XmlNodeType.Element Then payload.Add(CType(child, XmlElement))
@@ -266,7 +282,7 @@ Public Class DeviceState
             Next
         End If
         If group Is Nothing Then
-            group = CType(m_Items.SelectSingleNode("*[@List='" & family & "']"), XmlElement)
+            group = CType(items.SelectSingleNode("*[@List='" & family & "']"), XmlElement)
         End If
         If group Is Nothing Then
             Return Fault(NotSupported, family & " is not kept by this device.")
@@ -384,9 +400,10 @@ Public Class DeviceState
             Return New DeviceReply
         End If
 
-        Dim group As XmlElement = m_Items.Item(family)
+        Dim items As XmlElement = ItemsOf(family, message)
+        Dim group As XmlElement = items.Item(family)
         If group Is Nothing Then
-            group = CType(m_Items.SelectSingleNode("*[@List='" & family & "']"), XmlElement)
+            group = CType(items.SelectSingleNode("*[@List='" & family & "']"), XmlElement)
         End If
         If group Is Nothing OrElse Not group.HasAttribute("List") Then
             Return Fault(NotSupported, family & " is not kept by this device.")
@@ -407,9 +424,10 @@ Public Class DeviceState
     End Function
 
     Private Function ClearData(ByVal family As String, ByVal message As XmlElement) As DeviceReply
-        Dim group As XmlElement = m_Items.Item(family)
+        Dim items As XmlElement = ItemsOf(family, message)
+        Dim group As XmlElement = items.Item(family)
         If group Is Nothing Then
-            group = CType(m_Items.SelectSingleNode("*[@List='" & family & "']"), XmlElement)
+            group = CType(items.SelectSingleNode("*[@List='" & family & "']"), XmlElement)
         End If
         If group Is Nothing OrElse Not group.HasAttribute("List") Then
             Return Fault(NotSupported, family & " is not kept by this device.")

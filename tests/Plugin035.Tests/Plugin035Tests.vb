@@ -213,6 +213,25 @@ Public Class Plugin035Tests
     End Sub
 
     <Fact>
+    Public Sub SecondNetworksSpeedDialEditedOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        ' The device uses its second network (VLAN): the load reads its address book, and its page lists it.
+        Dim page As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialTypeVLAN, "MfpAbbrSettingVLAN")
+        Dim index As Integer = view.TargetDevice.DeviceDataVLAN.Address.AbbrCollection.Cast(Of CAbbr).ToList().FindIndex(Function(a) a.Name = "Lab")
+        Dim dials As ListView = Find(Of ListView)(page, "lstDial")
+        dials.SelectedItems.Clear()
+        dials.Items.Cast(Of ListViewItem).Single(Function(i) CInt(i.Tag) = index).Selected = True
+        Assert.Equal({"FSingleEdit"}, Answering(Sub() Find(Of Button)(page, "btnEdit_AcsD").PerformClick(),
+                                                 Sub(f) Find(Of TextBox)(f, "txtName").Text = "Lab desk"))
+        view.SetMenuEnabled()
+        Answering(Sub() Assert.True(view.WriteDevice()))
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"Lab desk"}, Registered(reopened.TargetDevice.DeviceDataVLAN.Address.AbbrCollection))
+        Assert.Equal({"Sales", "Support", "Accounts"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
+    End Sub
+
+    <Fact>
     Public Sub ProgramKeyMadeOnItsPageThroughItsEditorIsWrittenAndReadBack()
         Dim view As FDeviceView = Open(NewPlugin())
         Dim keyView As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AddressProgramType, "MfpProgramKeySetting")

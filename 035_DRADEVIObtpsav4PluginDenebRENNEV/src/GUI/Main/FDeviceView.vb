@@ -176,8 +176,10 @@ Namespace GUI.Main
             Dim parent As TreeNode = Nothing
             For i As Integer = 0 To UBound(m_ParameterInfo.FunctionValueArray)
                 Dim nodeType As NodeType = m_ParameterInfo.FunctionValueArray(i)
-                Dim isRoot As Boolean = nodeType.ToString().EndsWith("RootType")
+                Dim isRoot As Boolean = nodeType.ToString().EndsWith("RootType") OrElse nodeType.ToString().EndsWith("RootTypeVLAN")
                 If Not isRoot AndAlso Not HasView(nodeType) Then Continue For
+                ' The second network's nodes are there when the device uses it.
+                If nodeType.ToString().EndsWith("VLAN") AndAlso Not Me.TargetDevice.IsVLANEnable Then Continue For
                 Dim node As New TreeNode(m_ParameterInfo.FunctionStringArray(i)) With {.Tag = nodeType, .NodeFont = tvwFunction.Font}
                 m_ParameterInfo.FunctionNodeArray(i) = node
                 If isRoot Then
@@ -219,7 +221,8 @@ Namespace GUI.Main
         Private Shared Function HasView(ByVal nodeType As NodeType) As Boolean
             Select Case nodeType
                 Case NodeType.DeviceSystemType, NodeType.DeviceCounterType, NodeType.BoxList, NodeType.AddressSpeedDialType, NodeType.AddressProgramType, NodeType.AuthUserType, NodeType.AuthAccountType, _
-                     NodeType.AddressTitleType, NodeType.AddressPrefixSuffixType, NodeType.AddressPageName, NodeType.AuthServerGroupInfo
+                     NodeType.AddressTitleType, NodeType.AddressPrefixSuffixType, NodeType.AddressPageName, NodeType.AuthServerGroupInfo, _
+                     NodeType.AddressSpeedDialTypeVLAN
                     Return True
             End Select
             Return False
@@ -245,6 +248,8 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSetting.MfpPrefixSuffixSetting(info, device, m_ParameterInfo)
                 Case NodeType.AddressPageName
                     Return New MdiChild.AddressSetting.MfpPageNameSetting(info, device, m_ParameterInfo)
+                Case NodeType.AddressSpeedDialTypeVLAN
+                    Return New MdiChild.AddressSettingVLAN.MfpAbbrSettingVLAN(info, device, m_ParameterInfo)
                 Case NodeType.AuthUserType
                     Return New MdiChild.AuthSetting.MfpUserSetting(info, device, m_ParameterInfo)
                 Case NodeType.AuthAccountType

@@ -192,6 +192,9 @@ Namespace SdkLibV71.ComSequence
                         ' This is copied from the read device as a whole, not from the merged
                         ' result above, so it does not follow the section selection.
                         m_ResultDevice.DeviceData = m_targetDevice.DeviceDataB02.Copy()
+                        ' The second network (VLAN), when the device uses it.
+                        m_ResultDevice.IsVLANEnable = m_targetDevice.IsVLANEnable
+                        m_ResultDevice.DeviceDataB02VLAN = m_targetDevice.DeviceDataB02VLAN.Copy()
 
                         ' The cache is written from the read device, not from the merged result.
                         CLocalFileConctol.SaveToCacheFile(m_targetDevice, m_DataFolder, m_DeviceManagementInfo, m_CryptoKey)
@@ -520,6 +523,15 @@ Namespace SdkLibV71.ComSequence
                 Dim myAddressLoadConfig As CLoadConfig = m_DeviceManagementInfo.LoadConfigList.ItemByFunction(CEnumDefine.EFunction.ADDRESSBOOK)
                 If myAddressLoadConfig.DoLoad AndAlso myAddressLoadConfig.LoadOption = CEnumDefine.ELoadOption.LoadFromDevice AndAlso Not GetAddressData(myApiList) Then
                     Return False
+                End If
+
+                ' The second network's (VLAN) users and address book, when the device uses it.
+                If Not GetDeviceInfoDetail_SupportVLAN() Then
+                    Return False
+                End If
+                If m_targetDevice.IsVLANEnable Then
+                    If myAuthLoadConfig.DoLoad AndAlso myAuthLoadConfig.LoadOption = CEnumDefine.ELoadOption.LoadFromDevice Then GetAuthDataVLAN(myApiList)
+                    If myAddressLoadConfig.DoLoad AndAlso myAddressLoadConfig.LoadOption = CEnumDefine.ELoadOption.LoadFromDevice Then GetAddressDataVLAN(myApiList)
                 End If
 
                 RaiseEvent NextProgress(90)

@@ -418,10 +418,10 @@ Public Class MfpAbbrSettingVLAN
                 objAbbr.EditFlag = enmEditFlag
             Else
                 Select Case enmEditFlag
-                    Case CEnumDefine.EEditFlag.Regist ' 登録の場合、変更データにする
-                        objAbbr.EditFlag = CEnumDefine.EEditFlag.Change
-                    Case CEnumDefine.EEditFlag.Remove ' 空の場合、追加データにする
-                        objAbbr.EditFlag = CEnumDefine.EEditFlag.Add
+                    Case CEnumDefine.EEditFlag.Registered ' 登録の場合、変更データにする
+                        objAbbr.EditFlag = CEnumDefine.EEditFlag.Modified
+                    Case CEnumDefine.EEditFlag.NotRegistered ' 空の場合、追加データにする
+                        objAbbr.EditFlag = CEnumDefine.EEditFlag.Appended
                 End Select
             End If
 
@@ -456,10 +456,10 @@ Public Class MfpAbbrSettingVLAN
                 objAbbr.EditFlag = enmEditFlag
             Else
                 Select Case enmEditFlag
-                    Case CEnumDefine.EEditFlag.Regist ' 登録の場合、変更データにする
-                        objAbbr.EditFlag = CEnumDefine.EEditFlag.Change
-                    Case CEnumDefine.EEditFlag.Remove ' 空の場合、追加データにする
-                        objAbbr.EditFlag = CEnumDefine.EEditFlag.Add
+                    Case CEnumDefine.EEditFlag.Registered ' 登録の場合、変更データにする
+                        objAbbr.EditFlag = CEnumDefine.EEditFlag.Modified
+                    Case CEnumDefine.EEditFlag.NotRegistered ' 空の場合、追加データにする
+                        objAbbr.EditFlag = CEnumDefine.EEditFlag.Appended
                 End Select
             End If
             DispListViewItem(lstDial.SelectedItems(num))
@@ -527,16 +527,16 @@ Public Class MfpAbbrSettingVLAN
                         End If
 
                         ' Editing an entry back to its original state restores the original flag.
-                        ' Otherwise a registered entry becomes Change and an empty one becomes
-                        ' Add; any other flag stays as it was.
+                        ' Otherwise a registered entry becomes Modified and an empty one becomes
+                        ' Appended; any other flag stays as it was.
                         If .EditAbbr.Equals(GetOriginalInfo(intObjectIndex)) Then
                             .EditAbbr.EditFlag = enmEditFlag
                         Else
                             Select Case enmEditFlag
-                                Case CEnumDefine.EEditFlag.Regist ' 登録の場合、変更データにする
-                                    .EditAbbr.EditFlag = CEnumDefine.EEditFlag.Change
-                                Case CEnumDefine.EEditFlag.Remove ' 空の場合、追加データにする
-                                    .EditAbbr.EditFlag = CEnumDefine.EEditFlag.Add
+                                Case CEnumDefine.EEditFlag.Registered ' 登録の場合、変更データにする
+                                    .EditAbbr.EditFlag = CEnumDefine.EEditFlag.Modified
+                                Case CEnumDefine.EEditFlag.NotRegistered ' 空の場合、追加データにする
+                                    .EditAbbr.EditFlag = CEnumDefine.EEditFlag.Appended
                             End Select
                         End If
 
@@ -736,6 +736,24 @@ Public Class MfpAbbrSettingVLAN
         m_ParameterInfo.FDeviceView.mnuEditSearch.Enabled = bEnabled
     End Sub
 
+    ''' <summary>
+    ''' Switches the actions by the selection, as the first network's page does: edit when every
+    ''' selected row can be edited, delete when one is registered, copy when all are, paste when
+    ''' the clipboard's entries fit the free rows from the selection on; search with any row.
+    ''' </summary>
+    Private Sub SetButtonsEnabled()
+        Dim objDataEmptyAll, objDataEmptyUnder As CParameterInfo.DataEmptyStatus
+        Dim objDataExist As CParameterInfo.DataExistStatus
+        Dim bolAllEdited, bolEnableEdit As Boolean
+        Dim bolSelected As Boolean = lstDial.SelectedItems.Count > 0
+        If bolSelected Then GetSelectedRowStatus(objDataEmptyAll, objDataEmptyUnder, objDataExist, bolAllEdited, bolEnableEdit)
+        SetEnabledEditButton(bolSelected AndAlso bolEnableEdit)
+        SetEnabledDeleteButton(bolSelected AndAlso IsExistRegistedData(objDataExist))
+        SetEnabledCopyButton(bolSelected AndAlso bolAllEdited)
+        SetEnabledPasteButton(bolSelected AndAlso IsExistCopyData(objDataEmptyUnder))
+        SetEnabledFindButton(lstDial.Items.Count > 0)
+    End Sub
+
     ' 削除ボタン押下時
     Private Sub btnDelete_Acs_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDelete_Acs.Click
 
@@ -917,19 +935,19 @@ Public Class MfpAbbrSettingVLAN
                 ' 削除
                 For Each objListViewItem As System.Windows.Forms.ListViewItem In lstDial.SelectedItems
                     Abbr = GetAbbr(Convert.ToInt32(objListViewItem.Tag))
-                    ' Change and Regist become Delete so the device removes them. Add, Invalid and
-                    ' NoChange become Remove, which means an empty slot with nothing to send.
-                    ' Delete and Remove are left as they are.
+                    ' Modified and Registered become Deleted so the device removes them. Appended,
+                    ' OnError and OnErrorDuplicate become NotRegistered, an empty slot with nothing to
+                    ' send. Deleted and NotRegistered are left as they are.
                     Select Case Abbr.EditFlag
-                        Case CEnumDefine.EEditFlag.Change, CEnumDefine.EEditFlag.Regist
+                        Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
                             ' 変更 or 登録 → 削除
-                            Abbr.EditFlag = CEnumDefine.EEditFlag.Delete
-                        Case CEnumDefine.EEditFlag.Add
+                            Abbr.EditFlag = CEnumDefine.EEditFlag.Deleted
+                        Case CEnumDefine.EEditFlag.Appended
                             ' 追加 → （空）
                             ' 追加削除の場合実データ削除（クリア）実は登録時にファイルデータ再利用するから問題無いかもしれない
-                            Abbr.EditFlag = CEnumDefine.EEditFlag.Remove
-                        Case CEnumDefine.EEditFlag.Invalid, CEnumDefine.EEditFlag.NoChange
-                            Abbr.EditFlag = CEnumDefine.EEditFlag.Remove
+                            Abbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered
+                        Case CEnumDefine.EEditFlag.OnError, CEnumDefine.EEditFlag.OnErrorDuplicate
+                            Abbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered
                     End Select
 
                     ' デフォルトセット
@@ -1053,7 +1071,7 @@ Public Class MfpAbbrSettingVLAN
 
                 With .Item(intOriginalIndex)
 
-                    .EditFlag = CEnumDefine.EEditFlag.Add
+                    .EditFlag = CEnumDefine.EEditFlag.Appended
                     ' Abbr番号の復元
                     .AbbrNo = strAbbrNo
 
@@ -1103,7 +1121,7 @@ Public Class MfpAbbrSettingVLAN
                 If DenebRENNEVOPh10Plugin.Utility.CAbbr.Validator(.Item(intOriginalIndex), strClearErrorMessage, "", nowdate _
                                                 , m_ParameterInfo.IsSupportPrefixSuffix(Me.m_DeviceInfo)) = False Then
                     ' 検証エラーの場合、エラーデータにする
-                    .Item(intOriginalIndex).EditFlag = CEnumDefine.EEditFlag.Invalid
+                    .Item(intOriginalIndex).EditFlag = CEnumDefine.EEditFlag.OnError
                 End If
 
             End With
@@ -1139,7 +1157,7 @@ Public Class MfpAbbrSettingVLAN
                 ' A row still marked Delete counts as occupied, so a pending removal is not
                 ' overwritten by a paste. The method returns -1 when the start lies past the last
                 ' row or no free row follows it.
-                If (objAbbr.IsExist = False) And (objAbbr.EditFlag <> CEnumDefine.EEditFlag.Delete) Then
+                If (objAbbr.IsExist = False) And (objAbbr.EditFlag <> CEnumDefine.EEditFlag.Deleted) Then
                     intPasteListIndex = idx
                     Exit For
                 End If
@@ -1361,16 +1379,16 @@ Public Class MfpAbbrSettingVLAN
                     ' The old number is marked Delete so it is still sent for removal. An entry
                     ' that was only added here has nothing to remove, so it is reset to defaults
                     ' instead.
-                    If Me.GetAbbr(idx).EditFlag <> CEnumDefine.EEditFlag.Add Then
-                        Me.GetAbbr(idx).EditFlag = CEnumDefine.EEditFlag.Delete
-                    ElseIf Me.GetAbbr(idx).EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If Me.GetAbbr(idx).EditFlag <> CEnumDefine.EEditFlag.Appended Then
+                        Me.GetAbbr(idx).EditFlag = CEnumDefine.EEditFlag.Deleted
+                    ElseIf Me.GetAbbr(idx).EditFlag = CEnumDefine.EEditFlag.Appended Then
                         Me.GetAbbr(idx).SetDefault(False)
                     End If
 
                     ' 変更後間に対して表示データをセットする
                     Me.GetAbbr(CInt(changeAbbrNo) - 2001) = objAbbr.Copy
                     Me.GetAbbr(CInt(changeAbbrNo) - 2001).AbbrNo = changeAbbrNo
-                    Me.GetAbbr(CInt(changeAbbrNo) - 2001).EditFlag = CEnumDefine.EEditFlag.Add
+                    Me.GetAbbr(CInt(changeAbbrNo) - 2001).EditFlag = CEnumDefine.EEditFlag.Appended
                     ' Keeps the first number the entry ever had across repeated renumbers. If 2005
                     ' is moved to 2010 and then to 2020, OldAbbrNo stays "2005" because the second
                     ' pass reads it from the copy.
@@ -1510,7 +1528,7 @@ Public Class MfpAbbrSettingVLAN
                 Next
                 ' 変更フラグを立てる(1フラグでもあったらたてる)
                 If Flg Then
-                    objGroup.EditFlag = CEnumDefine.EEditFlag.Change
+                    objGroup.EditFlag = CEnumDefine.EEditFlag.Modified
 
                     ' プログラムキーのフラグも立てる
                     If DenebRENNEVOPh10Plugin.Utility.CProgramKey.IsFoundLinkGroupAbbrData(m_DeviceInfo.DeviceDataVLAN.Address.ProgramKeyCollection _
@@ -1543,7 +1561,7 @@ Public Class MfpAbbrSettingVLAN
 
                 ' 変更フラグを立てる(1フラグでもあったらたてる)
                 If Flg Then
-                    objProgramkey.EditFlag = CEnumDefine.EEditFlag.Change
+                    objProgramkey.EditFlag = CEnumDefine.EEditFlag.Modified
                 End If
             End If
             objProgramkey = Nothing
@@ -1560,7 +1578,7 @@ Public Class MfpAbbrSettingVLAN
 
             If objProgramkey.IsEntry Then
                 Dim objSend As DataObjectV71.Device.Address.Parameter.CAddressInfo = objProgramkey.SendConfiguration.AddressInfo
-                ' The parameter holds a group number. Matching keys only get the Change flag.
+                ' The parameter holds a group number. Matching keys only get the Modified flag.
                 If objSend.SendMode = "GroupAbbr" AndAlso objSend.GroupAbbrNo = tgtAbbrNo Then
                     Flg = True
                 End If
@@ -1568,7 +1586,7 @@ Public Class MfpAbbrSettingVLAN
 
                 ' 変更フラグを立てる(1フラグでもあったらたてる)
                 If Flg Then
-                    objProgramkey.EditFlag = CEnumDefine.EEditFlag.Change
+                    objProgramkey.EditFlag = CEnumDefine.EEditFlag.Modified
                 End If
             End If
             objProgramkey = Nothing
@@ -1624,13 +1642,13 @@ Public Class MfpAbbrSettingVLAN
                 Dim laterEmptyCount As Integer = 0
                 With m_DeviceInfo.DeviceDataVLAN.Address
                     For intIdx As Integer = editfrom To .AbbrCollection.Count - 1
-                        ' Here an entry counts as free unless it is Change, Add, Delete or Regist,
-                        ' so Remove, Invalid and NoChange entries count.
+                        ' Here an entry counts as free unless it is Modified, Appended, Deleted or
+                        ' Registered, so NotRegistered, OnError and OnErrorDuplicate entries count.
                         Select Case .AbbrCollection(intIdx).EditFlag
-                            Case CEnumDefine.EEditFlag.Change _
-                                , CEnumDefine.EEditFlag.Add _
-                                , CEnumDefine.EEditFlag.Delete _
-                                , CEnumDefine.EEditFlag.Regist
+                            Case CEnumDefine.EEditFlag.Modified _
+                                , CEnumDefine.EEditFlag.Appended _
+                                , CEnumDefine.EEditFlag.Deleted _
+                                , CEnumDefine.EEditFlag.Registered
 
                             Case Else
 
