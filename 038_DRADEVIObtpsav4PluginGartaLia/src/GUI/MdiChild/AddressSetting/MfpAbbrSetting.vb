@@ -18,6 +18,7 @@ Namespace GUI.MdiChild.AddressSetting
         Friend pnlButton As New Panel With {.Name = "pnlButton", .Dock = DockStyle.Bottom, .Height = 36}
         Friend WithEvents btnEdit_AcsD As New Button With {.Name = "btnEdit_AcsD", .Left = 8, .Top = 6, .Width = 100}
         Friend WithEvents btnDelete_Acs As New Button With {.Name = "btnDelete_Acs", .Left = 116, .Top = 6, .Width = 100}
+        Private myItemUnit As String
 
         Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As DataObjectV42.CDevice, ByVal _ParameterInfo As CParameterInfo)
             MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)
@@ -25,6 +26,7 @@ Namespace GUI.MdiChild.AddressSetting
             pnlButton.Controls.AddRange(New Control() {btnEdit_AcsD, btnDelete_Acs})
             Me.Controls.AddRange(New Control() {lstAbbr, pnlTitle, pnlButton})
             CFormUtility.SetControlStyle(Me, ToolTip1)
+            myItemUnit = Space(1) & lblDialItemCount.Text
             Utility.CAbbr.ResetListColumns(Utility.CAbbr.CreateListColumns(), lstAbbr)
             DispListView()
         End Sub
@@ -54,7 +56,7 @@ Namespace GUI.MdiChild.AddressSetting
                 lstAbbr.Items.Add(item)
             Next
             lstAbbr.EndUpdate()
-            lblDialItemCount.Text = GetDataCount().ToString()
+            lblDialItemCount.Text = GetDataCount().ToString() & myItemUnit
         End Sub
 
         ''' <summary>The count of registered speed dials.</summary>

@@ -18,6 +18,7 @@ Namespace GUI.MdiChild.AddressSetting
         Friend pnlButton As New Panel With {.Name = "pnlButton", .Dock = DockStyle.Bottom, .Height = 36}
         Friend WithEvents btnEdit_AcsD As New Button With {.Name = "btnEdit_AcsD", .Left = 8, .Top = 6, .Width = 100}
         Friend WithEvents btnDelete_Acs As New Button With {.Name = "btnDelete_Acs", .Left = 116, .Top = 6, .Width = 100}
+        Private myItemUnit As String
 
         Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As DataObjectV42.CDevice, ByVal _ParameterInfo As CParameterInfo)
             MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)
@@ -25,6 +26,7 @@ Namespace GUI.MdiChild.AddressSetting
             pnlButton.Controls.AddRange(New Control() {btnEdit_AcsD, btnDelete_Acs})
             Me.Controls.AddRange(New Control() {lstGroup, pnlTitle, pnlButton})
             CFormUtility.SetControlStyle(Me, ToolTip1)
+            myItemUnit = Space(1) & lblGroupItemCount.Text
             lstGroup.Columns.Add(CResource.GetResource("ListColumn_Status", "", ""), 65)
             lstGroup.Columns.Add(CResource.GetResource("ListColumn_GroupNo", "", ""), 60)
             lstGroup.Columns.Add(CResource.GetResource("ListColumn_GroupName", "", ""), 200)
@@ -52,7 +54,7 @@ Namespace GUI.MdiChild.AddressSetting
                 lstGroup.Items.Add(item)
             Next
             lstGroup.EndUpdate()
-            lblGroupItemCount.Text = GetDataCount().ToString()
+            lblGroupItemCount.Text = GetDataCount().ToString() & myItemUnit
         End Sub
 
         ''' <summary>The count of registered groups.</summary>
