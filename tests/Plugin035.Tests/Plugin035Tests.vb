@@ -232,6 +232,24 @@ Public Class Plugin035Tests
     End Sub
 
     <Fact>
+    Public Sub SecondNetworksUserEditedOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim page As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AuthUserTypeVLAN, "MfpUserSettingVLAN")
+        Dim users As ListView = Find(Of ListView)(page, "lstUser")
+        Dim row As ListViewItem = users.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "carol")
+        users.SelectedItems.Clear()
+        row.Selected = True
+        Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(page, "btnEdit_AcsD").PerformClick(),
+                                          Sub(f) Find(Of TextBox)(f, "txtUserName").Text = "carla"))
+        view.SetMenuEnabled()
+        Answering(Sub() Assert.True(view.WriteDevice()))
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Contains("carla", reopened.TargetDevice.DeviceDataVLAN.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName))
+        Assert.Equal({"alice", "bob"}, UserNames(reopened))
+    End Sub
+
+    <Fact>
     Public Sub ProgramKeyMadeOnItsPageThroughItsEditorIsWrittenAndReadBack()
         Dim view As FDeviceView = Open(NewPlugin())
         Dim keyView As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AddressProgramType, "MfpProgramKeySetting")

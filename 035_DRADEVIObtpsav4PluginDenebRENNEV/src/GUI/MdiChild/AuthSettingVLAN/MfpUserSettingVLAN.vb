@@ -380,7 +380,7 @@ Public Class MfpUserSettingVLAN
                 .UserBoxCount = 0
 
                 If .ShowDialog() = DialogResult.OK Then
-                    .EditUserInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.AddEntry
+                    .EditUserInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                     .EditUserInfo.IsDisplayValue = True
                     Me.m_DeviceInfo.DeviceDataVLAN.Authentication.UserCollection.Add(.EditUserInfo)
                     ' GetDataCount returns the new entry count. The new user is taken to be the
@@ -527,16 +527,16 @@ Public Class MfpUserSettingVLAN
                 If Not CUser.Validator(itmEdit, Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Security, Me.m_DeviceInfo.DeviceDataVLAN.Authentication.AuthSetting, _
                                        idx, Me.m_DeviceInfo.DeviceDataVLAN.Authentication.UserCollection, _
                                         Me.m_DeviceInfo.DeviceDataVLAN.Authentication.TrackCollection, False, strIconId, Me.m_DeviceInfo.DeviceDataVLAN.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting) Then
-                    itmEdit.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ErrorCode_settingInfoNonCorrespondence
+                    itmEdit.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnError
                 Else
                     ' A collection index past the end of the device's original list means the user
-                    ' was added locally. With 10 original users, index 10 is AddEntry. Otherwise
+                    ' was added locally. With 10 original users, index 10 is Appended. Otherwise
                     ' the flag depends on whether the edited user still equals its original.
                     If idx + 1 > GetOriginalCollection.Count Then
-                        itmEdit.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.AddEntry
+                        itmEdit.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                     Else
                         If itmEdit.Equals(Me.GetOriginalInfo(idx)) Then
-                            itmEdit.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotModified
+                            itmEdit.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                         Else
                             itmEdit.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                         End If
@@ -766,7 +766,7 @@ Public Class MfpUserSettingVLAN
                 objOriginal = New DataObjectV71.Device.UserAuth.CUserInfo
                 objOriginal.SetDefault()
             Else
-                If Me.GetObject(idx).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.AddEntry Then
+                If Me.GetObject(idx).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     objOriginal = New DataObjectV71.Device.UserAuth.CUserInfo
                     objOriginal.SetDefault()
                 Else
@@ -778,13 +778,13 @@ Public Class MfpUserSettingVLAN
             ' list knows.
             .UserBoxCount = CUser.GetUserBoxCount(objOriginal.AuthUserSetting.UserName, objOriginal.AuthUserSetting.ServerName, m_DeviceInfo.DeviceDataB02.DeviceBox.UserBoxList, Me.m_ParameterInfo.IsAuthTypeServerVLAN(Me.m_DeviceInfo, False))
             If .ShowDialog() = DialogResult.OK Then
-                ' The flag rule is the same as in SetList: past the original list means AddEntry;
-                ' otherwise NotModified or Modified by equality.
+                ' The flag rule is the same as in SetList: past the original list means Appended;
+                ' otherwise Registered or Modified by equality.
                 If idx + 1 > Me.GetOriginalCollection.Count Then
-                    .EditUserInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.AddEntry
+                    .EditUserInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                 Else
                     If .EditUserInfo.Equals(Me.GetOriginalInfo(idx)) Then
-                        .EditUserInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotModified
+                        .EditUserInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                     Else
                         .EditUserInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
@@ -861,7 +861,7 @@ Public Class MfpUserSettingVLAN
                             ' public with no owner name. Any other option leaves the box
                             ' unchanged. The result is True when at least one box was changed.
                             If BoxOption = "Delete" Then
-                                .UserBoxList(increment).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.DeleteEntry
+                                .UserBoxList(increment).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 UpdataBoxStatus4DeleteUser = True
                                 Continue For
                             Else
@@ -941,7 +941,7 @@ Public Class MfpUserSettingVLAN
                     Dim tempAuthNo As String = .AuthUserSetting.AuthNo
                     ' No original entry means the user was added locally and never sent to the
                     ' device. It is removed outright. Users known to the device instead stay in
-                    ' the list, flagged DeleteEntry.
+                    ' the list, flagged Deleted.
                     If oldInfo Is Nothing Then
                         ' 追加エントリーを削除する場合、
                         ' Entryを削除する
@@ -950,7 +950,7 @@ Public Class MfpUserSettingVLAN
                         Me.lstUser.Items(intIndex).Selected = False
                         Me.lstUser.Items(intIndex).Remove()
                     Else
-                        .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.DeleteEntry
+                        .EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
                         .AuthUserSetting.AuthNo = tempAuthNo
                         ' When no box dialog was shown (no selected user owns boxes), the box
                         ' operation defaults to "Public".
@@ -1021,7 +1021,7 @@ Public Class MfpUserSettingVLAN
 
 #Region "Edit"
 
-    Private Default Property GetObject(ByVal intObjectIndex As Integer) As DataObjectV71.Device.UserAuth.CUserInfo
+    Friend Default Property GetObject(ByVal intObjectIndex As Integer) As DataObjectV71.Device.UserAuth.CUserInfo
         Get
             Return Me.m_DeviceInfo.DeviceDataVLAN.Authentication.UserCollection.Item(intObjectIndex)
         End Get
@@ -1137,8 +1137,8 @@ Public Class MfpUserSettingVLAN
     Private Function isSelectedErrorData() As Boolean
         For Each itm As ListViewItem In lstUser.SelectedItems
             Select Case Me.GetObject(GetObjectIndex(itm)).EditFlag
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ErrorCode_settingInfoNonCorrespondence,
-                     DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ErrorCode_NotExistInDevice
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnError,
+                     DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return True
             End Select
         Next
@@ -1591,7 +1591,7 @@ Public Class MfpUserSettingVLAN
                     ' example, it becomes "7" when the add makes 7 users.
                     strNo = CStr(Me.m_DeviceInfo.DeviceDataVLAN.Authentication.UserCollection.Count)
                     ' @@@ Add Setting of Add report of output process 08/09/2005
-                    editFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.AddEntry
+                    editFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                 Else
                     intResetIndex = intPasteObjectIndex
                     ' An overwritten slot keeps the AuthNo of the entry it replaces.
@@ -1612,7 +1612,7 @@ Public Class MfpUserSettingVLAN
                 If Not CUser.Validator(.Item(intResetIndex), Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Security, Me.m_DeviceInfo.DeviceDataVLAN.Authentication.AuthSetting, intResetIndex, _
                     Me.m_DeviceInfo.DeviceDataVLAN.Authentication.UserCollection, _
                     Me.m_DeviceInfo.DeviceDataVLAN.Authentication.TrackCollection, False, strAddAddressBook, Me.m_DeviceInfo.DeviceDataVLAN.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting) Then
-                    .Item(intResetIndex).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ErrorCode_settingInfoNonCorrespondence
+                    .Item(intResetIndex).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnError
                 End If
                 ' After an append the search index is -1, so the next search restarts from row 0.
                 ' The list view is not redrawn inside this loop, so appended users are never
