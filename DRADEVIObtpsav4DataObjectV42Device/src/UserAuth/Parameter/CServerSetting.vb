@@ -212,11 +212,12 @@ Namespace UserAuth.Parameter
             ' objInfo must not be Nothing: the first member access on it raises
             ' NullReferenceException.
             With objInfo
-                ' Only FunctionLimit, DefaultServer, ActiveDirectoryTicket and
+                ' FunctionLimit, the servers, DefaultServer, ActiveDirectoryTicket and
                 ' SearchAttributeAuthPermission decide equality. Server type, domain names, NDS
-                ' tree and context, the password mode, the domain list, the authentication server
-                ' list and DefaultServerModifyFlag are not compared.
+                ' tree and context, the password mode, the domain list and DefaultServerModifyFlag
+                ' are not compared.
                 If Me.FunctionLimit.Equals(.FunctionLimit) = False Then Return False
+                If Me.AuthenticationServerInfoList.Equals(.AuthenticationServerInfoList) = False Then Return False
                 ' Compared as raw text, so "1" and "01" differ here although DefaultServerNumber
                 ' gives 1 for both.
                 If Me.DefaultServer.Equals(.DefaultServer) = False Then Return False
