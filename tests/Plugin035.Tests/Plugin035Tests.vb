@@ -360,6 +360,47 @@ Public Class Plugin035Tests
     End Sub
 
     <Fact>
+    Public Sub IcCardServerGroupEditedOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim page As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AuthICCServerGroupInfoList, "MfpICCServerGroupInfo")
+        Dim list As ListView = Find(Of ListView)(page, "lstTitle")
+        Assert.Equal("Card servers", list.Items(0).SubItems(2).Text)
+        list.SelectedItems.Clear()
+        list.Items(0).Selected = True
+        Assert.Equal({"FEditIccServerGroup"}, Answering(Sub() Find(Of Button)(page, "btnEdit_Acs").PerformClick(),
+                                                        Sub(dialog) Find(Of TextBox)(dialog, "txtServerGroupName").Text = "Card readers"))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        With reopened.TargetDevice.DeviceData.Authentication.AuthSetting.ServerGroupSetting.IccServerGroupInfoList(0)
+            Assert.Equal("Card readers", .ServerGroupName)
+            Assert.Equal("1", .ServerSelect1)
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub IcCardServerEditedOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim page As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AuthICCServerGroupServerInfoList, "MfpICCServerGroupServerInfo")
+        Dim list As ListView = Find(Of ListView)(page, "lstTitle")
+        list.SelectedItems.Clear()
+        list.Items(1).Selected = True
+        Assert.Equal({"FEditIccServerGroupServer"}, Answering(Sub() Find(Of Button)(page, "btnEdit_Acs").PerformClick(),
+                                                              Sub(dialog)
+                                                                  Find(Of TextBox)(dialog, "txtServerAddress").Text = "card2.example.test"
+                                                                  Find(Of RadioButton)(dialog, "rdoOther").Checked = True
+                                                              End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        With reopened.TargetDevice.DeviceData.Authentication.AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList(1)
+            Assert.True(.IsEntry())
+            Assert.Equal("card2.example.test", .ServerAddress)
+            Assert.Equal("Other", .ServerKind)
+        End With
+    End Sub
+
+    <Fact>
     Public Sub LocalFileExportedFromTheWindowSavedAndOpenedAgainGivesTheSameData()
         Dim plugin As CDenebRENNEVOPh10Plugin = NewPlugin()
         Dim view As FDeviceView = Open(plugin)

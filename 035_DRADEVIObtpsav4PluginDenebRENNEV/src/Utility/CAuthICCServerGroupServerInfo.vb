@@ -18,5 +18,14 @@ Namespace Utility
             Return objListColumnCollection
         End Function
 
+        Public Shared Sub ResetListColumns(ByVal objListColumnCollection As CListView.CListColumnCollection, ByVal lstView As ListView)
+            With lstView
+                Call .Clear()
+                For Each objColumn As CListView.CListColumn In objListColumnCollection
+                    Call objColumn.AddColumn(.Columns)
+                Next
+            End With
+        End Sub
+
     End Class
 End Namespace

@@ -420,14 +420,14 @@ Public Class MfpICCServerGroupInfo
                 ' Insert and Init go to Delete. Update, Invalid and Unknown go to Valid. Valid and
                 ' Delete are left as they are. The contents are cleared afterwards in every case.
                 Select Case (objData.EditFlag)
-                    Case EEditFlag.Insert, EEditFlag.Init
-                        objData.EditFlag = EEditFlag.Delete
+                    Case EEditFlag.Modified, EEditFlag.Registered
+                        objData.EditFlag = EEditFlag.Deleted
                         Exit Select
-                    Case EEditFlag.Update
-                        objData.EditFlag = EEditFlag.Valid
+                    Case EEditFlag.Appended
+                        objData.EditFlag = EEditFlag.NotRegistered
                         Exit Select
-                    Case EEditFlag.Invalid, EEditFlag.Unknown
-                        objData.EditFlag = EEditFlag.Valid
+                    Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
+                        objData.EditFlag = EEditFlag.NotRegistered
                         Exit Select
                 End Select
                 'データのクリア
@@ -524,11 +524,11 @@ Public Class MfpICCServerGroupInfo
             ' Init becomes Insert and Valid becomes Update, both marked as entered. Any other flag
             ' is left as the dialog's copy holds it.
             Select Case objEditFlag
-                Case EEditFlag.Init
-                    objIccServerGroupInfo.EditFlag = EEditFlag.Insert
+                Case EEditFlag.Registered
+                    objIccServerGroupInfo.EditFlag = EEditFlag.Modified
                     objIccServerGroupInfo.IsEntryInfo = True
-                Case EEditFlag.Valid
-                    objIccServerGroupInfo.EditFlag = EEditFlag.Update
+                Case EEditFlag.NotRegistered
+                    objIccServerGroupInfo.EditFlag = EEditFlag.Appended
                     objIccServerGroupInfo.IsEntryInfo = True
             End Select
         End If

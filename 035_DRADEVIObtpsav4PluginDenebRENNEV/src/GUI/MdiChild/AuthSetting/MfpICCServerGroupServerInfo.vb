@@ -519,12 +519,10 @@ Partial Public Class MfpICCServerGroupServerInfo
 
             ' 追加分の場合、新規に変更する。それ以外は削除に変更。
             Select Case objIccServerGroupServerInfo.EditFlag
-                Case EEditFlag.Edited, EEditFlag.Show
+                Case EEditFlag.Modified, EEditFlag.Registered
                     objIccServerGroupServerInfo.EditFlag = EEditFlag.Deleted
-                Case EEditFlag.Added
-                    objIccServerGroupServerInfo.EditFlag = EEditFlag.NoData
-                Case EEditFlag.DeleteToShow, EEditFlag.EditToShow
-                    objIccServerGroupServerInfo.EditFlag = EEditFlag.NoData
+                Case EEditFlag.Appended
+                    objIccServerGroupServerInfo.EditFlag = EEditFlag.NotRegistered
             End Select
 
             ' デフォルト値設定
@@ -623,13 +621,13 @@ Partial Public Class MfpICCServerGroupServerInfo
         Else
             ' 編集されている場合
             Select Case editFlag
-                Case EEditFlag.Show
-                    objIccServerGroupServerInfo.EditFlag = EEditFlag.Edited
+                Case EEditFlag.Registered
+                    objIccServerGroupServerInfo.EditFlag = EEditFlag.Modified
                     ' A changed entry is marked as registered so that it is saved.
                     objIccServerGroupServerInfo.IsEntryInfo = True
 
-                Case EEditFlag.NoData
-                    objIccServerGroupServerInfo.EditFlag = EEditFlag.Added
+                Case EEditFlag.NotRegistered
+                    objIccServerGroupServerInfo.EditFlag = EEditFlag.Appended
                     objIccServerGroupServerInfo.IsEntryInfo = True
 
             End Select

@@ -1,8 +1,15 @@
 ' Written for plug-in 176, which holds the IC-card server page (MfpICCServerGroupServerInfo) but no part holds its
 ' editor: the shortest form the page calls (the server to edit and its loaded state, shown as a dialog) and the
 ' page's columns show (the server's address and kind), with the port and search base a server is reached by.
+#If DENEBRENNEVOPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#End If
 
 Namespace GUI.Setting.Authentication.AuthServer
     ''' <summary>
@@ -28,7 +35,7 @@ Namespace GUI.Setting.Authentication.AuthServer
         Public Property EditIccServerGroupServerInfo() As CIccServerGroupServerInfo
         Public Property OriginalIccServerGroupServerInfo() As CIccServerGroupServerInfo
 
-        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV613.CDevice)
+        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As MfpData.CDevice)
             Me.Name = "FEditIccServerGroupServer"
             Me.Text = "IC card server"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
