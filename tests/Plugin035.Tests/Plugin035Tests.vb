@@ -280,6 +280,32 @@ Public Class Plugin035Tests
     End Sub
 
     <Fact>
+    Public Sub SecondNetworksProgramKeyMadeOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim keyView As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AddressProgramTypeVLAN, "MfpProgramKeySettingVLAN")
+        ' The second network holds no key: the user clicks the first, whose mouse-up turns the buttons on.
+        Dim keys As ListView = Find(Of ListView)(keyView, "lstProgramKey")
+        keys.Items(0).Selected = True
+        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(keys, {New MouseEventArgs(MouseButtons.Left, 1, 4, 4, 0)})
+        Assert.Equal({"FSelectMode", "FSingleEdit"}, Answering(Sub() Find(Of Button)(keyView, "btnEdit_AcsD").PerformClick(),
+                                                              Sub(dialog)
+                                                                  If dialog.Name = "FSelectMode" Then
+                                                                      Find(Of RadioButton)(dialog, "rdoEmail_Acs").Checked = True
+                                                                  Else
+                                                                      Find(Of GUI.UserComponent.PsaInputText)(dialog, "txtName").Text = "Lab key"
+                                                                      Find(Of GUI.UserComponent.PsaInputText)(Find(Of GUI.Setting.Address.UserControl.UCtlEmail)(dialog, "ctlEmail"), "txtAddress").Text = "lab@example.com"
+                                                                  End If
+                                                              End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Dim key As CProgramKey = reopened.TargetDevice.DeviceDataVLAN.Address.ProgramKeyCollection(0)
+        Assert.Equal("Lab key", key.Name)
+        Assert.Equal("lab@example.com", key.SendConfiguration.AddressInfo.EmailMode.ToInfo)
+        Assert.Equal("Scan to sales", reopened.TargetDevice.DeviceData.Address.ProgramKeyCollection(0).Name)
+    End Sub
+
+    <Fact>
     Public Sub TitleEditedOnItsPageIsWrittenAndReadBack()
         Dim view As FDeviceView = Open(NewPlugin())
         Dim page As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AddressTitleType, "MfpTitleSetting")

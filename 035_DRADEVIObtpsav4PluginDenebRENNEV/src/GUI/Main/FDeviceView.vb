@@ -222,7 +222,7 @@ Namespace GUI.Main
             Select Case nodeType
                 Case NodeType.DeviceSystemType, NodeType.DeviceCounterType, NodeType.BoxList, NodeType.AddressSpeedDialType, NodeType.AddressProgramType, NodeType.AuthUserType, NodeType.AuthAccountType, _
                      NodeType.AddressTitleType, NodeType.AddressPrefixSuffixType, NodeType.AddressPageName, NodeType.AuthServerGroupInfo, NodeType.AuthICCServerGroupInfoList, NodeType.AuthICCServerGroupServerInfoList, _
-                     NodeType.AddressSpeedDialTypeVLAN, NodeType.AuthUserTypeVLAN
+                     NodeType.AddressSpeedDialTypeVLAN, NodeType.AuthUserTypeVLAN, NodeType.AddressProgramTypeVLAN
                     Return True
             End Select
             Return False
@@ -252,6 +252,8 @@ Namespace GUI.Main
                     Return New MdiChild.AddressSettingVLAN.MfpAbbrSettingVLAN(info, device, m_ParameterInfo)
                 Case NodeType.AuthUserType
                     Return New MdiChild.AuthSetting.MfpUserSetting(info, device, m_ParameterInfo)
+                Case NodeType.AddressProgramTypeVLAN
+                    Return New MdiChild.AddressSettingVLAN.MfpProgramKeySettingVLAN(info, device, m_ParameterInfo)
                 Case NodeType.AuthUserTypeVLAN
                     Return New MdiChild.AuthSettingVLAN.MfpUserSettingVLAN(info, device, m_ParameterInfo)
                 Case NodeType.AuthAccountType

@@ -279,7 +279,7 @@ Public Class MfpProgramKeySettingVLAN
                 Dim objSelectObject As CProgramKey = Me.SelectedObject(0)
 
                 ' A key deleted in this session cannot be edited.
-                If Me.SelectedObject(0).EditFlag = EEditFlag.Destroy Then
+                If Me.SelectedObject(0).EditFlag = EEditFlag.Deleted Then
                     SetEnabledEditButton(False)
                 Else
                     SetEnabledEditButton(bolEnableEdit)
@@ -294,7 +294,7 @@ Public Class MfpProgramKeySettingVLAN
                     SetEnabledDeleteButton(False)
                     SetEnabledCopyButton(False)
                     ' A destroyed slot does not accept a paste.
-                    If Me.SelectedObject(0).EditFlag = EEditFlag.Destroy Then
+                    If Me.SelectedObject(0).EditFlag = EEditFlag.Deleted Then
                         SetEnabledPasteButton(False)
                     Else
                         SetEnabledPasteButton(IsExistCopyData(objDataEmptyUnder))
@@ -565,16 +565,16 @@ Public Class MfpProgramKeySettingVLAN
     Private Function CreateOriginalInfo(ByVal intIndex As Integer, ByVal objEditProgramKey As CProgramKey) As CProgramKey
 
         ' Builds the baseline that the edited key is compared with, from the flag in
-        ' DeviceDataB02VLAN. For Delete plus a Destroy edit, and for CreateDelete, the baseline is
+        ' DeviceDataB02VLAN. For Registered plus a Deleted edit, and for NotRegistered, the baseline is
         ' a default-valued copy carrying that flag. Otherwise it is a copy of the stored key.
         Select Case GetOriginalInfo(intIndex).EditFlag
-            Case EEditFlag.Delete
+            Case EEditFlag.Registered
                 Select Case objEditProgramKey.EditFlag
-                    Case EEditFlag.Destroy '今回削除されたデータ
+                    Case EEditFlag.Deleted '今回削除されたデータ
                         'デフォルト値の新規オブジェクトを作成し比較対象とする
                         Dim objDefaultNew As CProgramKey = objEditProgramKey.Copy()
                         Utility.CProgramKey.SettingDefault(objDefaultNew, m_DeviceInfo.IsA4Device)
-                        objDefaultNew.EditFlag = EEditFlag.Delete
+                        objDefaultNew.EditFlag = EEditFlag.Registered
 
                         '新たに作成した比較対象を返す
                         Return objDefaultNew
@@ -582,11 +582,11 @@ Public Class MfpProgramKeySettingVLAN
                         '元のオブジェクトを比較対象とする
                         Return GetOriginalInfo(intIndex).Copy
                 End Select
-            Case EEditFlag.CreateDelete
+            Case EEditFlag.NotRegistered
                 'デフォルト値の新規オブジェクトを作成し比較対象とする
                 Dim objDefaultNew As CProgramKey = objEditProgramKey.Copy()
                 Utility.CProgramKey.SettingDefault(objDefaultNew, m_DeviceInfo.IsA4Device)
-                objDefaultNew.EditFlag = EEditFlag.CreateDelete
+                objDefaultNew.EditFlag = EEditFlag.NotRegistered
 
                 '新たに作成した比較対象を返す
                 Return objDefaultNew
@@ -664,10 +664,10 @@ Public Class MfpProgramKeySettingVLAN
                         Else
                             'データの両方が異なるときの対応
                             Select Case EditFlg
-                                Case EEditFlag.Delete                       '既存データの場合
-                                    .EditProgramKey.EditFlag = EEditFlag.Normal 'Update
-                                Case EEditFlag.CreateDelete
-                                    .EditProgramKey.EditFlag = EEditFlag.Create
+                                Case EEditFlag.Registered                       '既存データの場合
+                                    .EditProgramKey.EditFlag = EEditFlag.Modified 'Update
+                                Case EEditFlag.NotRegistered
+                                    .EditProgramKey.EditFlag = EEditFlag.Appended
                             End Select
                         End If
 
@@ -737,10 +737,10 @@ Public Class MfpProgramKeySettingVLAN
                             Else
                                 'データの両方が異なるときの対応
                                 Select Case EditFlg
-                                    Case EEditFlag.Delete '既存データの場合
-                                        .EditFlag = EEditFlag.Normal
-                                    Case EEditFlag.CreateDelete
-                                        .EditFlag = EEditFlag.Create
+                                    Case EEditFlag.Registered '既存データの場合
+                                        .EditFlag = EEditFlag.Modified
+                                    Case EEditFlag.NotRegistered
+                                        .EditFlag = EEditFlag.Appended
                                 End Select
                             End If
 
@@ -874,15 +874,15 @@ Public Class MfpProgramKeySettingVLAN
             For i = 0 To lstProgramKey.SelectedItems.Count - 1
                 objProgramKey = SelectedObject(i)
                 With objProgramKey
-                    ' Delete transitions: Normal and Delete become Destroy. Create, NormalDelete
-                    ' and CreateNormalDelete become CreateDelete. Any other flag is left as it is.
+                    ' Delete transitions: Modified and Registered become Deleted. Appended, OnError
+                    ' and OnErrorDuplicate become NotRegistered. Any other flag is left as it is.
                     Select Case .EditFlag
-                        Case EEditFlag.Normal, EEditFlag.Delete
-                            .EditFlag = EEditFlag.Destroy
-                        Case EEditFlag.Create
-                            .EditFlag = EEditFlag.CreateDelete
-                        Case EEditFlag.NormalDelete, EEditFlag.CreateNormalDelete
-                            .EditFlag = EEditFlag.CreateDelete
+                        Case EEditFlag.Modified, EEditFlag.Registered
+                            .EditFlag = EEditFlag.Deleted
+                        Case EEditFlag.Appended
+                            .EditFlag = EEditFlag.NotRegistered
+                        Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
+                            .EditFlag = EEditFlag.NotRegistered
                     End Select
                     .Name = ""
                     .SendConfiguration.AddressInfo.SendMode = "None"
@@ -992,7 +992,7 @@ Public Class MfpProgramKeySettingVLAN
 
                     With .Item(intObjectIndex)
                         'Object上書き
-                        .EditFlag = EEditFlag.Create
+                        .EditFlag = EEditFlag.Appended
                         .KeyNo = strPreviousSeq
                         .SendConfiguration.AddressInfo.SmimeSetting.AddressNo = strPreviousSeq
 
