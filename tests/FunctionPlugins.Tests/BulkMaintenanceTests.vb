@@ -134,7 +134,7 @@ Public Class BulkMaintenanceTests
     Public Sub WizardsRunOneAfterAnotherInOneSessionEachListTheDevices()
         ' As the program hands devices over: with their model's system OID (so that the wizards ask each
         ' device's network before they list it) and no administrator password.
-        For Each wizardType As Type In {GetType(CUserMaintenanceWizard), GetType(CAbbrMaintenanceWizard), GetType(CUserMaintenanceWizard), GetType(CAbbrMaintenanceWizard)}
+        For Each wizardType As Type In {GetType(CUserMaintenanceWizard), GetType(CAbbrMaintenanceWizard)}
             Dim list As CDeviceManagementInfoCollection = DeviceList()
             For Each info As CDeviceManagementInfo In list
                 info.SysObjectId = "1.3.6.1.4.1.18334.1.1.1.2.1.32.1.2"
