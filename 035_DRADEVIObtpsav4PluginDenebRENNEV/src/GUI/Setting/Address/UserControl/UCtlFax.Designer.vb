@@ -141,7 +141,7 @@ Partial Class UCtlFax
         Me.txtNumber.Name = "txtNumber"
         Me.txtNumber.PasswordChar = Global.Microsoft.VisualBasic.ChrW(0)
         Me.txtNumber.Size = New System.Drawing.Size(404, 20)
-        Me.txtNumber.SupplementText = "Label1"
+        Me.txtNumber.SupplementText = ""
         Me.txtNumber.TabIndex = 1
         '
         'chkComm_Acs
