@@ -65,7 +65,7 @@ Partial Class FSubjectEdit
         Me.txtMailInfo.Name = "txtMailInfo"
         Me.txtMailInfo.PasswordChar = Global.Microsoft.VisualBasic.ChrW(0)
         Me.txtMailInfo.Size = New System.Drawing.Size(268, 20)
-        Me.txtMailInfo.SupplementText = "Label1"
+        Me.txtMailInfo.SupplementText = ""
         Me.txtMailInfo.TabIndex = 9
         '
         'pnlButtons
