@@ -50,7 +50,7 @@ Partial Class FPageNameEdit
         Me.txtPageName.Name = "txtPageName"
         Me.txtPageName.PasswordChar = Global.Microsoft.VisualBasic.ChrW(0)
         Me.txtPageName.Size = New System.Drawing.Size(268, 20)
-        Me.txtPageName.SupplementText = "Label1"
+        Me.txtPageName.SupplementText = ""
         Me.txtPageName.TabIndex = 9
         Me.txtPageName.TextReadOnly = False
         '

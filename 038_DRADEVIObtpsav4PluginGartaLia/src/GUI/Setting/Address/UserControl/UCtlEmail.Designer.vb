@@ -66,7 +66,7 @@ Partial Class UCtlEmail
         Me.txtAddress.Name = "txtAddress"
         Me.txtAddress.PasswordChar = Global.Microsoft.VisualBasic.ChrW(0)
         Me.txtAddress.Size = New System.Drawing.Size(404, 20)
-        Me.txtAddress.SupplementText = "Label1"
+        Me.txtAddress.SupplementText = ""
         Me.txtAddress.TabIndex = 1
         Me.txtAddress.TextReadOnly = False
         '
@@ -89,7 +89,7 @@ Partial Class UCtlEmail
         Me.grpSMime.Size = New System.Drawing.Size(536, 104)
         Me.grpSMime.TabIndex = 22
         Me.grpSMime.TabStop = False
-        Me.grpSMime.Text = "GroupBox1"
+        Me.grpSMime.Text = "S/MIME"
         '
         'lblSMimeStates
         '
@@ -98,7 +98,7 @@ Partial Class UCtlEmail
         Me.lblSMimeStates.Name = "lblSMimeStates"
         Me.lblSMimeStates.Size = New System.Drawing.Size(188, 24)
         Me.lblSMimeStates.TabIndex = 24
-        Me.lblSMimeStates.Text = "Label1"
+        Me.lblSMimeStates.Text = ""
         '
         'btnSMimeDelete_AcsD
         '
