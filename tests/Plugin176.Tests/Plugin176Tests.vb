@@ -357,7 +357,7 @@ Public Class Plugin176Tests
         ' The wizard: its confirm page (Start), then its result page (Complete).
         Assert.Equal({"AuthRestoreWizard", "AuthRestoreWizard"}, Answering(Sub() ClickMenu(view, "MenuItem_0_6"),
                                                                            Sub(dialog) results.AddRange(dialog.Controls.Find("lblResult_No", True).Select(Function(c) c.Text))))
-        Assert.DoesNotContain("Write Error", Assert.Single(results))
+        Assert.DoesNotContain("could not be written", Assert.Single(results))
 
         ' The restore wrote the window's users and tracks to the device again.
         Dim reopened As FDeviceView = Open(NewPlugin())

@@ -255,7 +255,7 @@ Partial Class UCtlIfax
         Me.txtAddress.Name = "txtAddress"
         Me.txtAddress.PasswordChar = Global.Microsoft.VisualBasic.ChrW(0)
         Me.txtAddress.Size = New System.Drawing.Size(377, 20)
-        Me.txtAddress.SupplementText = "Label1"
+        Me.txtAddress.SupplementText = ""
         Me.txtAddress.TabIndex = 1
         Me.txtAddress.TextReadOnly = False
         '

@@ -140,7 +140,7 @@ Partial Class UCtlIfaxProgram
         Me.txtAddress.Name = "txtAddress"
         Me.txtAddress.PasswordChar = Global.Microsoft.VisualBasic.ChrW(0)
         Me.txtAddress.Size = New System.Drawing.Size(356, 20)
-        Me.txtAddress.SupplementText = "Label1"
+        Me.txtAddress.SupplementText = ""
         Me.txtAddress.TabIndex = 1
         '
         'lblIfaxAddress_Acs
