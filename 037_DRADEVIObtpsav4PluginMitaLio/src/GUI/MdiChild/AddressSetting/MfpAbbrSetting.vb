@@ -55,7 +55,7 @@ Namespace GUI.MdiChild.AddressSetting
                 lstAbbr.Items.Add(item)
             Next
             lstAbbr.EndUpdate()
-            lblAbbrItemCount.Text = GetDataCount().ToString()
+            lblAbbrItemCount.Text = GetDataCount().ToString() & " / " & AbbrCollection.Count.ToString()
         End Sub
 
         ''' <summary>The count of registered speed dials.</summary>
