@@ -405,6 +405,24 @@ Public Class Plugin035Tests
     End Sub
 
     <Fact>
+    Public Sub SimpleServerGroupEditedOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim page As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AuthSimpleServerGroupInfoList, "MfpSimpleServerGroupInfo")
+        Dim list As ListView = Find(Of ListView)(page, "lstTitle")
+        Assert.Equal("Branch office", list.Items(0).SubItems(2).Text)
+        list.SelectedItems.Clear()
+        list.Items(0).Selected = True
+        Assert.Equal({"FEditSimpleServerGroup"}, Answering(Sub() Find(Of Button)(page, "btnEdit_Acs").PerformClick(),
+                                                           Sub(dialog) Find(Of TextBox)(dialog, "txtServerGroupName").Text = "Branch servers"))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        With Open(NewPlugin()).TargetDevice.DeviceData.Authentication.AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList(0)
+            Assert.Equal("Branch servers", .ServerGroupName)
+            Assert.Equal("1", .ServerSelect1)
+        End With
+    End Sub
+
+    <Fact>
     Public Sub IcCardServerEditedOnItsPageIsWrittenAndReadBack()
         Dim view As FDeviceView = Open(NewPlugin())
         Dim page As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AuthICCServerGroupServerInfoList, "MfpICCServerGroupServerInfo")

@@ -221,7 +221,7 @@ Namespace GUI.Main
         Private Shared Function HasView(ByVal nodeType As NodeType) As Boolean
             Select Case nodeType
                 Case NodeType.DeviceSystemType, NodeType.DeviceCounterType, NodeType.BoxList, NodeType.AddressSpeedDialType, NodeType.AddressProgramType, NodeType.AuthUserType, NodeType.AuthAccountType, _
-                     NodeType.AddressTitleType, NodeType.AddressPrefixSuffixType, NodeType.AddressPageName, NodeType.AuthServerGroupInfo, NodeType.AuthICCServerGroupInfoList, NodeType.AuthICCServerGroupServerInfoList, _
+                     NodeType.AddressTitleType, NodeType.AddressPrefixSuffixType, NodeType.AddressPageName, NodeType.AuthServerGroupInfo, NodeType.AuthICCServerGroupInfoList, NodeType.AuthICCServerGroupServerInfoList, NodeType.AuthSimpleServerGroupInfoList, _
                      NodeType.AddressSpeedDialTypeVLAN, NodeType.AuthUserTypeVLAN, NodeType.AddressProgramTypeVLAN
                     Return True
             End Select
@@ -260,6 +260,8 @@ Namespace GUI.Main
                     Return New MdiChild.AuthSetting.MfpTrackSetting(info, device, m_ParameterInfo)
                 Case NodeType.AuthServerGroupInfo
                     Return New MdiChild.AuthSetting.MfpServerGroupInfo(info, device, m_ParameterInfo)
+                Case NodeType.AuthSimpleServerGroupInfoList
+                    Return New MdiChild.AuthSetting.MfpSimpleServerGroupInfo(info, device, m_ParameterInfo)
                 Case NodeType.AuthICCServerGroupInfoList
                     Return New MdiChild.AuthSetting.MfpICCServerGroupInfo(info, device, m_ParameterInfo)
                 Case NodeType.AuthICCServerGroupServerInfoList

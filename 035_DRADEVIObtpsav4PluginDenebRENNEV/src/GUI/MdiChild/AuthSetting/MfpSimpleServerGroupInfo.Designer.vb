@@ -1,6 +1,6 @@
 Namespace GUI.MdiChild.AuthSetting
 Partial Class MfpSimpleServerGroupInfo
-    Inherits DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.ComponentDevice.AbstractMfpView
+    Inherits DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.MdiChild.AbstractMfpView
 
 #Region "Component Designer generated code"
     'UserControl はコンポーネント一覧をクリーンアップするために dispose をオーバーライドします。

@@ -126,7 +126,7 @@ Public Class MfpSimpleServerGroupInfo
 #End Region
 
 #Region "Property"
-    Default Private Property GetObject(ByVal intObjectIndex As Integer) As CSimpleServerGroupInfo
+    Private Property GetObject(ByVal intObjectIndex As Integer) As CSimpleServerGroupInfo
         Get
             Return m_DeviceInfo.DeviceData.Authentication.AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList(intObjectIndex)
         End Get
@@ -273,16 +273,14 @@ Public Class MfpSimpleServerGroupInfo
         If myMessageBox.ShowYesNoMsg("Message_DeleteAddressItem") = DialogResult.Yes Then
             For intIndex = 0 To lstTitle.SelectedItems.Count - 1
                 With Me.SelectedObject(intIndex)
-                    ' Entry and Rollback become Delete, while Edit, Import and Restore become
-                    ' Properties. Any other flag is kept, and SetDefault runs for every selected
+                    ' Modified and Registered become Deleted, while Appended becomes
+                    ' NotRegistered. Any other flag is kept, and SetDefault runs for every selected
                     ' entry either way.
                     Select Case .EditFlag
-                        Case EEditFlag.Entry, EEditFlag.Rollback
-                            .EditFlag = EEditFlag.Delete
-                        Case EEditFlag.Edit
-                            .EditFlag = EEditFlag.Properties
-                        Case EEditFlag.Import, EEditFlag.Restore
-                            .EditFlag = EEditFlag.Properties
+                        Case EEditFlag.Modified, EEditFlag.Registered
+                            .EditFlag = EEditFlag.Deleted
+                        Case EEditFlag.Appended
+                            .EditFlag = EEditFlag.NotRegistered
                     End Select
                     .SetDefault()
                 End With
@@ -331,14 +329,14 @@ Public Class MfpSimpleServerGroupInfo
         If objSimpleServerGroupInfo.Equals(GetOriginalInfo(intObjectIndex)) Then
             objSimpleServerGroupInfo.EditFlag = objEditFlag
         Else
-            ' Rollback becomes Entry and Properties becomes Edit, both marked IsEntryInfo. Any
+            ' Registered becomes Modified and NotRegistered becomes Appended, both marked IsEntryInfo. Any
             ' other flag keeps what the dialog copy carried.
             Select Case objEditFlag
-                Case EEditFlag.Rollback
-                    objSimpleServerGroupInfo.EditFlag = EEditFlag.Entry
+                Case EEditFlag.Registered
+                    objSimpleServerGroupInfo.EditFlag = EEditFlag.Modified
                     objSimpleServerGroupInfo.IsEntryInfo = True
-                Case EEditFlag.Properties
-                    objSimpleServerGroupInfo.EditFlag = EEditFlag.Edit
+                Case EEditFlag.NotRegistered
+                    objSimpleServerGroupInfo.EditFlag = EEditFlag.Appended
                     objSimpleServerGroupInfo.IsEntryInfo = True
             End Select
         End If

@@ -1,5 +1,11 @@
 ' Written for plug-in 176 (see FEditServerGroup): the editor of the simple server-group page (MfpSimpleServerGroupInfo).
+#If DENEBRENNEVOPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.Parameter
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+#End If
 
 Namespace GUI.Setting.Authentication.AuthServer
     ''' <summary>
@@ -18,7 +24,7 @@ Namespace GUI.Setting.Authentication.AuthServer
             End Set
         End Property
 
-        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV613.CDevice)
+        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As MfpData.CDevice)
             MyBase.New(_ParameterInfo, _DeviceInfo)
         End Sub
 
