@@ -311,4 +311,23 @@ Public Class Plugin171Tests
         Assert.Equal(CAuthSetting.EAuthModeSimple_MideVan.TrackAndServer, reopened.TargetDevice.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
     End Sub
 
+    <Fact>
+    Public Sub AuthServerEditedOnItsPageIsWrittenAndReadBack()
+        ' SdkLibV65 writes the auth settings where the users are loaded too, as the program loads them.
+        Dim view As FDeviceView = Open(NewPlugin(everyFunction:=True))
+        Dim serverView As Form = ShowFunction(view, CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthModeServerType, "MfpServerSetting")
+        Dim rows As ListView = Find(Of ListView)(serverView, "lstTitle")
+        rows.SelectedItems.Clear()
+        rows.Items(0).Selected = True
+        Assert.Equal({"FEditLDAP"}, Answering(Sub() Find(Of Button)(serverView, "btnEdit_AcsD").PerformClick(),
+                                              Sub(dialog)
+                                                  Find(Of TextBox)(dialog, "txtServerName").Text = "ldap2"
+                                                  Find(Of TextBox)(dialog, "txtServerAddress").Text = "ldap2.psa.test"
+                                              End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim server = Open(NewPlugin()).TargetDevice.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(0)
+        Assert.Equal({"ldap2", "ldap2.psa.test"}, {server.ServerName, server.LdapServerInfo.ServerAddress})
+    End Sub
+
 End Class

@@ -191,7 +191,7 @@ Namespace GUI.Main
                     tvwFunction.Nodes.Add(node)
                     parent = node
                 ElseIf parent IsNot Nothing Then
-                    parent.Nodes.Add(node)
+                    FamilyRoot(nodeType, parent).Nodes.Add(node)
                 End If
             Next
             ' Roots without a child that has a window leave the tree. CParameterInfo keeps their nodes:
@@ -206,12 +206,28 @@ Namespace GUI.Main
             If tvwFunction.Nodes.Count > 0 Then tvwFunction.SelectedNode = tvwFunction.Nodes(0)
         End Sub
 
+        ''' <summary>
+        ''' The root a function's node stands under: its family's (address book, auth, device
+        ''' information), where the array lists the node after another family's root (the auth
+        ''' servers); else the root before it.
+        ''' </summary>
+        Private Function FamilyRoot(ByVal nodeType As CIcarusPh10PluginTypes.FunctionTreeNodeType, ByVal parent As TreeNode) As TreeNode
+            For Each family As String In {"Address", "Auth", "DeviceInfo"}
+                If nodeType.ToString().StartsWith(family.Replace("Info", "")) Then
+                    Dim index As Integer = Array.FindIndex(m_ParameterInfo.FunctionValueArray, Function(t) t.ToString() = family & "RootType")
+                    If index >= 0 AndAlso m_ParameterInfo.FunctionNodeArray(index) IsNot Nothing Then Return m_ParameterInfo.FunctionNodeArray(index)
+                End If
+            Next
+            Return parent
+        End Function
+
         Private Shared Function HasView(ByVal nodeType As CIcarusPh10PluginTypes.FunctionTreeNodeType) As Boolean
             Select Case nodeType
                 Case CIcarusPh10PluginTypes.FunctionTreeNodeType.DeviceSystemType, _
                      CIcarusPh10PluginTypes.FunctionTreeNodeType.DeviceCounterType, _
                      CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthAccountType, _
                      CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthUserType, _
+                     CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthModeServerType, _
                      CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressRootType, _
                      CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, _
                      CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressGroupType, _
@@ -236,6 +252,8 @@ Namespace GUI.Main
                     Return New MdiChild.AuthSetting.MfpTrackSetting(info, device, m_ParameterInfo)
                 Case CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthUserType
                     Return New MdiChild.AuthSetting.MfpUserSetting(info, device, m_ParameterInfo)
+                Case CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthModeServerType
+                    Return New MdiChild.AuthSetting.MfpServerSetting(info, device, m_ParameterInfo)
                 Case CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressRootType
                     Return New MdiChild.AddressSetting.MfpAddressInfo(info, device, m_ParameterInfo)
                 Case CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType

@@ -6,6 +6,9 @@
 #If PELMEDOR Then
 Imports ServerInfo = DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.Parameter.CAuthenticationServerInfo
 Imports DeviceInfo = DRADEVIO.bt.psa.v4.DataObjectV62.CDevice
+#ElseIf ICARUSPH10PLUGIN Then
+Imports ServerInfo = DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth.Parameter.CAuthenticationServerInfo
+Imports DeviceInfo = DRADEVIO.bt.psa.v4.DataObjectV65.CDevice
 #ElseIf GARTALIA Then
 Imports ServerInfo = DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.Parameter.CAuthenticationServerInfo
 Imports DeviceInfo = DRADEVIO.bt.psa.v4.DataObjectV42.CDevice
@@ -148,6 +151,8 @@ Namespace GUI.Setting.Authentication.AuthServer
         End Sub
     End Class
 
+#If Not ICARUSPH10PLUGIN Then
+    ' V6.5's servers hold no NDS information.
     Public Class FEditNDS
         Inherits FEditServer
         Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DeviceInfo)
@@ -165,6 +170,7 @@ Namespace GUI.Setting.Authentication.AuthServer
             MyBase.New(_ParameterInfo, _DeviceInfo)
         End Sub
     End Class
+#End If
 
     Public Class FEditLDAP
         Inherits FEditServer
