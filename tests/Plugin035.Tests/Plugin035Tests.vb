@@ -445,6 +445,28 @@ Public Class Plugin035Tests
     End Sub
 
     <Fact>
+    Public Sub SimpleServerGroupServerEditedOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim page As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AuthSimpleServerGroupServerInfoList, "MfpSimpleServerGroupServerInfo")
+        Dim list As ListView = Find(Of ListView)(page, "lstTitle")
+        Assert.Equal({"Windows server", "branch1.example.test"}, {list.Items(0).SubItems(2).Text, list.Items(0).SubItems(3).Text})
+        list.SelectedItems.Clear()
+        list.Items(0).Selected = True
+        Assert.Equal({"FEditSimpleServerGroupServer"}, Answering(Sub() Find(Of Button)(page, "btnEdit_Acs").PerformClick(),
+                                                                 Sub(dialog)
+                                                                     Find(Of TextBox)(dialog, "txtServerAddress").Text = "branch2.example.test"
+                                                                     Find(Of RadioButton)(dialog, "rdoOther").Checked = True
+                                                                 End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        With Open(NewPlugin()).TargetDevice.DeviceData.Authentication.AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList(0)
+            Assert.True(.IsEntry())
+            Assert.Equal("branch2.example.test", .ServerAddress)
+            Assert.Equal("Other", .ServerKind)
+        End With
+    End Sub
+
+    <Fact>
     Public Sub LocalFileExportedFromTheWindowSavedAndOpenedAgainGivesTheSameData()
         Dim plugin As CDenebRENNEVOPh10Plugin = NewPlugin()
         Dim view As FDeviceView = Open(plugin)

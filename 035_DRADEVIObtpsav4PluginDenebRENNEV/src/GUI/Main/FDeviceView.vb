@@ -221,7 +221,7 @@ Namespace GUI.Main
         Private Shared Function HasView(ByVal nodeType As NodeType) As Boolean
             Select Case nodeType
                 Case NodeType.DeviceSystemType, NodeType.DeviceCounterType, NodeType.BoxList, NodeType.AddressSpeedDialType, NodeType.AddressProgramType, NodeType.AuthUserType, NodeType.AuthAccountType, _
-                     NodeType.AddressTitleType, NodeType.AddressPrefixSuffixType, NodeType.AddressPageName, NodeType.AuthServerGroupInfo, NodeType.AuthICCServerGroupInfoList, NodeType.AuthICCServerGroupServerInfoList, NodeType.AuthSimpleServerGroupInfoList, _
+                     NodeType.AddressTitleType, NodeType.AddressPrefixSuffixType, NodeType.AddressPageName, NodeType.AuthServerGroupInfo, NodeType.AuthICCServerGroupInfoList, NodeType.AuthICCServerGroupServerInfoList, NodeType.AuthSimpleServerGroupInfoList, NodeType.AuthSimpleServerGroupServerInfoList, _
                      NodeType.AddressSpeedDialTypeVLAN, NodeType.AuthUserTypeVLAN, NodeType.AddressProgramTypeVLAN
                     Return True
             End Select
@@ -262,6 +262,8 @@ Namespace GUI.Main
                     Return New MdiChild.AuthSetting.MfpServerGroupInfo(info, device, m_ParameterInfo)
                 Case NodeType.AuthSimpleServerGroupInfoList
                     Return New MdiChild.AuthSetting.MfpSimpleServerGroupInfo(info, device, m_ParameterInfo)
+                Case NodeType.AuthSimpleServerGroupServerInfoList
+                    Return New MdiChild.AuthSetting.MfpSimpleServerGroupServerInfo(info, device, m_ParameterInfo)
                 Case NodeType.AuthICCServerGroupInfoList
                     Return New MdiChild.AuthSetting.MfpICCServerGroupInfo(info, device, m_ParameterInfo)
                 Case NodeType.AuthICCServerGroupServerInfoList

@@ -575,18 +575,15 @@ Public Class MfpSimpleServerGroupServerInfo
         If Me.myMessageBox.ShowYesNoMsg("Message_DeleteAddressItem") = System.Windows.Forms.DialogResult.Yes Then
             For i = 0 To Me.lstTitle.SelectedItems.Count - 1
                 Dim objSimpleServerGroupServerInfo As CSimpleServerGroupServerInfo = Me.SelectedObject(i)
-                ' Registered or unregistered entries become IsDelete. Edited, new and
-                ' delete-cancelled entries become IsEditCanceled. Any other flag is left as it is.
+                ' Modified and Registered entries become Deleted, Appended entries NotRegistered.
+                ' Any other flag is left as it is.
                 Select Case objSimpleServerGroupServerInfo.EditFlag
 
-                    Case CEnumDefine.EEditFlag.IsEntry, CEnumDefine.EEditFlag.IsUnregister
-                        objSimpleServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag.IsDelete
+                    Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
+                        objSimpleServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag.Deleted
 
-                    Case CEnumDefine.EEditFlag.IsEdited
-                        objSimpleServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag.IsEditCanceled
-
-                    Case CEnumDefine.EEditFlag.IsNewEntry, CEnumDefine.EEditFlag.IsDeleteCanceled
-                        objSimpleServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag.IsEditCanceled
+                    Case CEnumDefine.EEditFlag.Appended
+                        objSimpleServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag.NotRegistered
 
                 End Select
 
@@ -681,19 +678,19 @@ Public Class MfpSimpleServerGroupServerInfo
 
         Else
 
-            ' Only entries that started as unregistered or edit-cancelled have their flag and
+            ' Only entries that started as unregistered or registered have their flag and
             ' IsEntryInfo changed here. For any other original flag, the flag returned by the
             ' dialog is kept.
             Select Case enumOriginalValue
 
                 '更新前が「未エントリー」だった場合
-                Case CEnumDefine.EEditFlag.IsUnregister
-                    objSimpleServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag.IsEntry
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    objSimpleServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag.Appended
                     objSimpleServerGroupServerInfo.IsEntryInfo = True
 
-                '更新前が「編集取消」だった場合
-                Case CEnumDefine.EEditFlag.IsEditCanceled
-                    objSimpleServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag.IsEdited
+                '更新前が「登録済み」だった場合
+                Case CEnumDefine.EEditFlag.Registered
+                    objSimpleServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag.Modified
                     objSimpleServerGroupServerInfo.IsEntryInfo = True
 
             End Select

@@ -47,9 +47,16 @@ Namespace GUI.Setting.Authentication.AuthServer
             CFormUtility.SetControlStyle(Me, ToolTip1)
         End Sub
 
+        ''' <summary>The server the dialog edits (035's simple-group server editor hands its own).</summary>
+        Protected Overridable ReadOnly Property EditServer() As Object
+            Get
+                Return EditIccServerGroupServerInfo
+            End Get
+        End Property
+
         Protected Overrides Sub OnLoad(ByVal e As EventArgs)
             MyBase.OnLoad(e)
-            With EditIccServerGroupServerInfo
+            With EditServer
                 txtServerAddress.Text = .ServerAddress
                 rdoOther.Checked = .ServerKind = CIccServerGroupServerInfo.ServerKind_Other
                 rdoWinServer.Checked = Not rdoOther.Checked
@@ -59,7 +66,7 @@ Namespace GUI.Setting.Authentication.AuthServer
         End Sub
 
         Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
-            With EditIccServerGroupServerInfo
+            With EditServer
                 .ServerAddress = txtServerAddress.Text
                 .ServerKind = If(rdoOther.Checked, CIccServerGroupServerInfo.ServerKind_Other, CIccServerGroupServerInfo.ServerKind_WinServer)
                 .PortNo = txtPortNo.Text
