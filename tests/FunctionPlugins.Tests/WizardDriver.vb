@@ -207,6 +207,8 @@ Friend Class WizardDriver
                 Dim page As Control = Find(dialog, "pnlClient_No").Controls(0)
                 ' 004's device page, shown while the wizard asks the devices' networks, is filled once they answer
                 If page.GetType().Name = "SelectDevice" AndAlso CType(Find(page, "ltvDeviceList"), ListView).Items.Count = 0 Then Return
+                ' a page that works on the devices (004's load pages) offers Cancel once they have answered
+                If page.GetType().Name = CancelOn AndAlso Not Find(dialog, "btnCancel").Enabled Then Return
                 If m_Done.Add(page) Then
                     Pages.Add(page.GetType().Name)
                     If page.GetType().Name = CancelOn Then
