@@ -292,7 +292,7 @@ Public Class DeviceState
             Dim reply As New DeviceReply
             For Each entry As XmlElement In payload
                 If entry.LocalName <> group.GetAttribute("List") Then Continue For
-                Dim copy As XmlNode = m_Data.ImportNode(entry, True)
+                Dim copy As XmlNode = Import(New List(Of XmlElement) From {entry})(0)
                 If TextOf(message, "CreateCondition/Auto") = "true" Then
                     ' The device numbers the new entry: one above the highest number it keeps.
                     Dim number As Integer = 0
@@ -528,10 +528,18 @@ Public Class DeviceState
         Return payload
     End Function
 
+    ''' <summary>
+    ''' Copies what a Set sends into the data, without the program's own edit state (EditFlag), which a
+    ''' device keeps none of: a Get answers only what the device holds.
+    ''' </summary>
     Private Function Import(ByVal elements As List(Of XmlElement)) As List(Of XmlElement)
         Dim copies As New List(Of XmlElement)
         For Each element As XmlElement In elements
-            copies.Add(CType(m_Data.ImportNode(element, True), XmlElement))
+            Dim copy As XmlElement = CType(m_Data.ImportNode(element, True), XmlElement)
+            For Each flag As XmlNode In copy.SelectNodes(".//*[local-name()='EditFlag']")
+                flag.ParentNode.RemoveChild(flag)
+            Next
+            copies.Add(copy)
         Next
         Return copies
     End Function
