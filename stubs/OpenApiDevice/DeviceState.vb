@@ -292,7 +292,7 @@ Public Class DeviceState
             Dim reply As New DeviceReply
             For Each entry As XmlElement In payload
                 If entry.LocalName <> group.GetAttribute("List") Then Continue For
-                Dim copy As XmlNode = Import(New List(Of XmlElement) From {entry})(0)
+                Dim copy As XmlNode = Import(entry)
                 If TextOf(message, "CreateCondition/Auto") = "true" Then
                     ' The device numbers the new entry: one above the highest number it keeps.
                     Dim number As Integer = 0
@@ -532,16 +532,16 @@ Public Class DeviceState
     ''' Copies what a Set sends into the data, without the program's own edit state (EditFlag), which a
     ''' device keeps none of: a Get answers only what the device holds.
     ''' </summary>
-    Private Function Import(ByVal elements As List(Of XmlElement)) As List(Of XmlElement)
-        Dim copies As New List(Of XmlElement)
-        For Each element As XmlElement In elements
-            Dim copy As XmlElement = CType(m_Data.ImportNode(element, True), XmlElement)
-            For Each flag As XmlNode In copy.SelectNodes(".//*[local-name()='EditFlag']")
-                flag.ParentNode.RemoveChild(flag)
-            Next
-            copies.Add(copy)
+    Private Function Import(ByVal element As XmlElement) As XmlElement
+        Dim copy As XmlElement = CType(m_Data.ImportNode(element, True), XmlElement)
+        For Each flag As XmlNode In copy.SelectNodes(".//*[local-name()='EditFlag']")
+            flag.ParentNode.RemoveChild(flag)
         Next
-        Return copies
+        Return copy
+    End Function
+
+    Private Function Import(ByVal elements As List(Of XmlElement)) As List(Of XmlElement)
+        Return elements.Select(Function(element) Import(element)).ToList()
     End Function
 
     Private Shared Function FindItem(ByVal group As XmlElement, ByVal itemName As String) As XmlElement

@@ -26,12 +26,7 @@ Namespace Utility
         End Function
 
         Public Shared Sub ResetListColumns(ByVal objListColumnCollection As CListView.CListColumnCollection, ByVal lstView As ListView)
-            With lstView
-                Call .Clear()
-                For Each objColumn As CListView.CListColumn In objListColumnCollection
-                    Call objColumn.AddColumn(.Columns)
-                Next
-            End With
+            CAuthICCServerGroupInfo.ResetListColumns(objListColumnCollection, lstView)
         End Sub
 
     End Class

@@ -14,7 +14,6 @@ Namespace GUI.Setting.Authentication.AuthServer
 
         Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As v4.DataObjectV71.CDevice)
             MyBase.New(_ParameterInfo, _DeviceInfo)
-            Me.Name = "FEditSimpleServerGroupServer"
             Me.Text = "Simple server group server"
         End Sub
 

@@ -36,7 +36,7 @@ Namespace GUI.Setting.Authentication.AuthServer
         Public Property OriginalIccServerGroupServerInfo() As CIccServerGroupServerInfo
 
         Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As MfpData.CDevice)
-            Me.Name = "FEditIccServerGroupServer"
+            Me.Name = Me.GetType().Name
             Me.Text = "IC card server"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
             Me.ClientSize = New Drawing.Size(372, 202)
