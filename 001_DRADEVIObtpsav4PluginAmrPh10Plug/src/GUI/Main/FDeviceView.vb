@@ -391,7 +391,7 @@ Namespace GUI.Main
                 BuildFunctionTree()
             ElseIf Not import.UserCancel Then
                 Dim msg As New CMessageBox(m_Plugin.MessageBoxTitle)
-                msg.ShowErrorMsg("Message_LoadError", "")
+                msg.ShowErrorMsg("Message_FailedFileUnmatchPassword", "")
             End If
         End Sub
 
@@ -406,7 +406,7 @@ Namespace GUI.Main
             If Not import.ExecuteImportAuthSetting(device, Me.TargetDevice, Me.TargetDeviceManagementInfo, m_Plugin.HelpFolderPath) Then
                 If Not import.UserCancel Then
                     Dim msg As New CMessageBox(m_Plugin.MessageBoxTitle)
-                    msg.ShowErrorMsg("Message_LoadError", "")
+                    msg.ShowErrorMsg("Message_FailedFileUnmatchPassword", "")
                 End If
                 Return
             End If
