@@ -53,7 +53,7 @@ Namespace GUI.UserComponent
             End If
             If enmType = ControlType.ieMultiLine Then Me.Multiline = True
             If enmType = ControlType.Necessary AndAlso objLabelNecessary IsNot Nothing AndAlso objTitle IsNot Nothing Then
-                objTitle.Text = objLabelNecessary.Text & objTitle.Text
+                objTitle.Text = "*" & objTitle.Text
             End If
         End Sub
 

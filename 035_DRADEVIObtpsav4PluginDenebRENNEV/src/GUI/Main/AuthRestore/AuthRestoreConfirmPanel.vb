@@ -138,8 +138,8 @@ Namespace GUI.Main.AuthRestore
             Dim objAuthentication As DataObjectV71.Device.CAuthentication = m_AuthRestoreSetting.Device.DeviceData.Authentication
             Dim intMax, intEntry, intEmpty, intError As Integer
 
-            lstRestoreData.Columns.Add("", 220)
-            lstRestoreData.Columns.Add("", 320)
+            lstRestoreData.Columns.Add(CResource.GetResource("ListColumn_ItemName", "", ""), 220)
+            lstRestoreData.Columns.Add(CResource.GetResource("ListColumn_Value", "", ""), 320)
             lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("ListColumn_AuthModeSetting", "", ""), GetAuthModeDisplayExpression_MideVan(objAuthentication.AuthSetting)}))
             If IsAuthSettingNone(objAuthentication.AuthSetting) Then Return
             If DoUserSetting(objAuthentication.AuthSetting) Then

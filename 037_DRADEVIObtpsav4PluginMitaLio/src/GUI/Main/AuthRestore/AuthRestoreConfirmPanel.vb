@@ -202,9 +202,9 @@ Public Class AuthRestoreConfirmPanel
         Dim objAuthentication As DataObjectV401.Device.CAuthentication = Me.m_AuthRestoreSetting.Device.DeviceData.Authentication
         Dim intMax, intEntry, intEmpty, intError As Integer
 
-        Me.lstRestoreData.Columns.Add("", 220)
-        Me.lstRestoreData.Columns.Add("", 320)
-        Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("ListColumn_AuthModeSetting", "", ""), objAuthentication.AuthSetting.SimpleAuthenticateMode.ToString()}))
+        Me.lstRestoreData.Columns.Add(CResource.GetResource("ListColumn_ItemName", "", ""), 220)
+        Me.lstRestoreData.Columns.Add(CResource.GetResource("ListColumn_Value", "", ""), 320)
+        Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("ListColumn_AuthModeSetting", "", ""), CResource.GetResource("AuthModeSimple_" & objAuthentication.AuthSetting.SimpleAuthenticateMode.ToString(), "", "")}))
         If Me.IsAuthSettingNone(objAuthentication.AuthSetting) Then Return
         If Me.DoUserSetting(objAuthentication.AuthSetting) Then
             Utility.CUser.DataCount(objAuthentication, intMax, intEntry, intEmpty, intError)

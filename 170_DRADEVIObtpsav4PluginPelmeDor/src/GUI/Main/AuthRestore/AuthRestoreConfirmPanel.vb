@@ -244,8 +244,8 @@ Namespace GUI.Main.AuthRestore
             Dim objAuthentication As DataObjectV62.Device.CAuthentication = Me.m_AuthRestoreSetting.Device.DeviceData.Authentication
             Dim intMax, intEntry, intEmpty, intError As Integer
 
-            Me.lstRestoreData.Columns.Add("", 220)
-            Me.lstRestoreData.Columns.Add("", 320)
+            Me.lstRestoreData.Columns.Add(CResource.GetResource("ListColumn_ItemName", "", ""), 220)
+            Me.lstRestoreData.Columns.Add(CResource.GetResource("ListColumn_Value", "", ""), 320)
             Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("ListColumn_AuthModeSetting", "", ""), Me.GetAuthModeDisplayExpression_MideVan(objAuthentication.AuthSetting)}))
             If Me.IsAuthSettingNone(objAuthentication.AuthSetting) Then Return
             If Me.DoUserSetting(objAuthentication.AuthSetting) Then

@@ -171,8 +171,8 @@ Partial Public Class AuthRestoreConfirmPanel
         Dim objAuthentication As DataObjectV65.Device.CAuthentication = Me.m_AuthRestoreSetting.Device.DeviceData.Authentication
         Dim intMax, intEntry, intEmpty, intError As Integer
 
-        Me.lstRestoreData.Columns.Add("", 220)
-        Me.lstRestoreData.Columns.Add("", 320)
+        Me.lstRestoreData.Columns.Add(CResource.GetResource("ListColumn_ItemName", "", ""), 220)
+        Me.lstRestoreData.Columns.Add(CResource.GetResource("ListColumn_Value", "", ""), 320)
         Me.lstRestoreData.Items.Add(New ListViewItem(New String() {CResource.GetResource("ListColumn_AuthModeSetting", "", ""), CWizardResource.GetAuthModeDisplayExpression(objAuthentication.AuthSetting)}))
         If Me.IsAuthSettingNone(objAuthentication.AuthSetting) Then Return
         If Me.DoUserSetting(objAuthentication.AuthSetting) Then

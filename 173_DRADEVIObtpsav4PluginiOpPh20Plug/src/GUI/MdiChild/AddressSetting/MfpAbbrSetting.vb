@@ -57,12 +57,12 @@ Namespace GUI.MdiChild.AddressSetting
                 item.SubItems.Add(objAbbr.Name)
                 item.SubItems.Add(m_ParameterInfo.GetSendModeNameSpeedDial(objAbbr.SendConfiguration.AddressInfo.SendMode))
                 item.SubItems.Add(m_ParameterInfo.GetAddressPhone(objAbbr.SendConfiguration.AddressInfo, Nothing, Nothing))
-                item.SubItems.Add(objAbbr.WellUse)
+                item.SubItems.Add(m_ParameterInfo.GetWellUse(CBool(objAbbr.WellUse)))
                 item.SubItems.Add(objAbbr.SearchKey)
                 lstAbbr.Items.Add(item)
             Next
             lstAbbr.EndUpdate()
-            lblDialItemCount.Text = GetDataCount().ToString()
+            lblDialItemCount.Text = String.Format(CResource.GetResource("Message_EntryCount", "", ""), GetDataCount())
         End Sub
 
         ''' <summary>The count of registered speed dials.</summary>

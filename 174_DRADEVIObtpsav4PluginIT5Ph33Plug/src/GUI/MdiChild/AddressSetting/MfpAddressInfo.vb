@@ -45,8 +45,8 @@ Namespace GUI.MdiChild.AddressSetting
         End Sub
 
         Private Shared Sub ShowCount(ByVal lblEntry As Label, ByVal lblError As Label, ByVal intEntry As Integer, ByVal intError As Integer)
-            lblEntry.Text = intEntry.ToString()
-            lblError.Text = intError.ToString()
+            lblEntry.Text = String.Format(CResource.GetResource("Message_EntryCount", "", ""), intEntry)
+            lblError.Text = String.Format(CResource.GetResource("Message_ErrorCount", "", ""), intError)
         End Sub
 
     End Class

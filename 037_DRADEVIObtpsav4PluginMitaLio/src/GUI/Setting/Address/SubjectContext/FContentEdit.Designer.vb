@@ -53,7 +53,7 @@ Partial Class FContentEdit
         Me.lblNecessary.Size = New System.Drawing.Size(372, 16)
         Me.lblNecessary.TabIndex = 10
         Me.lblNecessary.Tag = "40689"
-        Me.lblNecessary.Text = "AboutNecessary"
+        Me.lblNecessary.Text = "*: Required"
         Me.lblNecessary.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
         'txtMailInfo

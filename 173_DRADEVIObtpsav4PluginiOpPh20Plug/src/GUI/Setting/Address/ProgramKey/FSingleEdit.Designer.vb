@@ -176,7 +176,7 @@ Partial Class FSingleEdit
         Me.txtName.Name = "txtName"
         Me.txtName.PasswordChar = Global.Microsoft.VisualBasic.ChrW(0)
         Me.txtName.Size = New System.Drawing.Size(408, 20)
-        Me.txtName.SupplementText = "Label1"
+        Me.txtName.SupplementText = ""
         Me.txtName.TabIndex = 4
         Me.txtName.TextReadOnly = False
         '
@@ -206,7 +206,7 @@ Partial Class FSingleEdit
         Me.lblNecessary.Size = New System.Drawing.Size(268, 20)
         Me.lblNecessary.TabIndex = 2
         Me.lblNecessary.Tag = "40689"
-        Me.lblNecessary.Text = "AboutNecessary"
+        Me.lblNecessary.Text = "*: Required"
         Me.lblNecessary.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'lblKeyNo
