@@ -18,8 +18,9 @@ Partial Public Class MfpDeviceInfo
             AddRow(lstDeviceBasicInfo, "DeviceInfo_MacAddress", .MacAddress)
         End With
         For Each config As CLoadConfig In m_DeviceManagementInfo.LoadConfigList
-            If config.DoLoad Then
-                Dim item As New ListViewItem(config.FunctionKind.ToString())
+            Dim key As String = LastAccessKey(config.FunctionKind)
+            If config.DoLoad AndAlso key <> "" Then
+                Dim item As New ListViewItem(CResource.GetResource(key, "", ""))
                 SetAccessTime(item, config)
                 lstLastAccess.Items.Add(item)
             End If
@@ -35,6 +36,19 @@ Partial Public Class MfpDeviceInfo
             End With
         End If
     End Sub
+
+    ''' <summary>
+    ''' The text of a function the window loads, as the load names it (address book, administrator
+    ''' and authentication settings); "" for the others, which the list leaves out.
+    ''' </summary>
+    Private Shared Function LastAccessKey(ByVal func As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine.EFunction) As String
+        Select Case func
+            Case DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine.EFunction.Address : Return "Message_LastAccess_AddressSetting"
+            Case DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine.EFunction.Administrator : Return "Message_LastAccess_AdminSetting"
+            Case DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine.EFunction.Authentication : Return "Message_LastAccess_AuthSetting"
+        End Select
+        Return ""
+    End Function
 
     Private Shared Sub AddRow(ByVal list As ListView, ByVal key As String, ByVal value As String)
         Dim item As New ListViewItem(CResource.GetResource(key, "", ""))
