@@ -208,7 +208,11 @@ Public Class Plugin037Tests
         Dim rightKey As FDeviceView = Open(NewPlugin())
         ShowFunction(rightKey, CMitaLioTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
         Answering(Sub() ClickMenu(rightKey, "MenuItem_0_3_0"), Sub(dialog) ChooseBackup(dialog, backup, CryptoKey))
-        Assert.Contains("Imported desk", rightKey.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).Select(Function(a) a.Name))
+        ' The backup's entries are marked to write, and Write sends them.
+        Answering(Sub() Find(Of Button)(rightKey, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"Sales", "Imported desk", "Accounts"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
     End Sub
 
     <Fact>

@@ -285,55 +285,55 @@ Namespace GUI.Main.FileIO
 
             'Address Book Collection表示項目リスト
             For i = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1
-                ' Entries the backup carried as Delete are reset to unedited, so they show as
-                ' plain imported data and not as pending deletions.
-                If _Device.DeviceData.Address.AbbrCollection.Item(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
-                    _Device.DeviceData.Address.AbbrCollection.Item(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                ' Entries the backup carries as registered (as a load gives them) become
+                ' Modified, so they show as changed and the write sends them over the blank originals.
+                If _Device.DeviceData.Address.AbbrCollection.Item(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.Address.AbbrCollection.Item(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
 
             For j = 0 To _Device.DeviceData.Address.GroupAbbrCollection.Count - 1
-                If _Device.DeviceData.Address.GroupAbbrCollection.Item(j).EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
-                    _Device.DeviceData.Address.GroupAbbrCollection.Item(j).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                If _Device.DeviceData.Address.GroupAbbrCollection.Item(j).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.Address.GroupAbbrCollection.Item(j).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
 
             'Program Key Collection表示項目リスト
             For k = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1
-                If _Device.DeviceData.Address.ProgramKeyCollection.Item(k).EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
-                    _Device.DeviceData.Address.ProgramKeyCollection.Item(k).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                If _Device.DeviceData.Address.ProgramKeyCollection.Item(k).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.Address.ProgramKeyCollection.Item(k).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
 
 
             'Subject & Contents & Prefix & Suffix Setting
             For m = 0 To _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Count - 1
-                If _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Item(m).EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
-                    _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Item(m).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                If _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Item(m).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList.Item(m).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
 
             For n = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Item(n).EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Item(n).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Item(n).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList.Item(n).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
 
             For o = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Item(o).EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Item(o).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Item(o).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList.Item(o).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
 
             For p = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Item(p).EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Item(p).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Item(p).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList.Item(p).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
 
             For q = 0 To _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Count - 1
-                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Item(q).EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
-                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Item(q).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Item(q).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList.Item(q).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
 
