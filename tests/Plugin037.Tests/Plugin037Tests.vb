@@ -216,6 +216,38 @@ Public Class Plugin037Tests
     End Sub
 
     <Fact>
+    Public Sub AuthSettingsOfABackupFileAreRestoredAfterARestoreAndAWriteInTheSameWindow()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim backup As String = Path.Combine(m_Folder, "users.bin")
+        ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Answering(Sub() ClickMenu(view, "MenuItem_0_4_1"), Sub(dialog) TypeFileName(dialog, backup))
+        Dim results As New List(Of String)
+        Dim restore As Action = Sub()
+                                    ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+                                    Answering(Sub() ClickMenu(view, "MenuItem_0_6"), Sub(dialog) results.AddRange(dialog.Controls.Find("lblResult_No", True).Select(Function(c) c.Text)))
+                                End Sub
+        restore()
+
+        ' After the restore, bob renamed and written in the same window.
+        Dim userView As Form = ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Dim list As ListView = Find(Of ListView)(userView, "lstUser")
+        list.SelectedItems.Clear()
+        list.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Any(Function(s) s.Text = "bob")).Selected = True
+        Answering(Sub() Find(Of Button)(userView, "btnEdit_AcsD").PerformClick(), Sub(dialog) If dialog.Name = "FEdit" Then Find(Of TextBox)(dialog, "txtUserName").Text = "robert")
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+        Assert.Contains("robert", Open(NewPlugin()).TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName))
+
+        ' File > Import > Auth settings from a backup file (on the address nodes), then the restore writes it.
+        ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Answering(Sub() ClickMenu(view, "MenuItem_0_3_1"), Sub(dialog) ChooseBackup(dialog, backup, CryptoKey))
+        restore()
+        Assert.Equal(2, results.Count)
+        Assert.DoesNotContain(Library.CResource.GetResource("Message_WriteError", "", ""), results)
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal({"alice", "bob"}, reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Where(Function(u) u.AuthUserSetting.UserType = "User").Select(Function(u) u.AuthUserSetting.UserName))
+    End Sub
+
+    <Fact>
     Public Sub ProgramKeyMadeOnThePageThroughItsEditorIsWrittenAndReadBack()
         Dim view As FDeviceView = Open(NewPlugin())
         Dim keyView As Form = ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AddressProgramType, "MfpProgramKeySetting")

@@ -382,14 +382,14 @@ Namespace GUI.Main
 
         ''' <summary>
         ''' Restores the auth settings of the window's data to the device (the auth restore wizard)
-        ''' and shows what the device holds after it.
+        ''' and loads what the device holds after it, which a later write or restore in this window
+        ''' checks the device against.
         ''' </summary>
         Private Sub RestoreAuthSetting(ByVal sender As Object, ByVal e As EventArgs) Handles mnuAuthRestore.Click
             Dim control As New AuthRestore.AuthRestoreControl(Me.TargetDeviceManagementInfo, Me.TargetDevice, Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath, False, True)
             If Not control.Execute() Then Return
             Me.TargetDeviceManagementInfo = control.ResultManagementInfo
-            Me.TargetDevice = control.ResultDevice
-            BuildFunctionTree()
+            LoadDevice()
         End Sub
 
         Private Sub EditMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditAdd.Click, mnuEditModify.Click, mnuEditRemove.Click, mnuEditCopy.Click, mnuEditPaste.Click, mnuEditSearch.Click, mnuEditSetDefault.Click, mnuListColumnSetting.Click
