@@ -169,7 +169,7 @@ Public Class Plugin037Tests
                                                      texts.AddRange(dialog.Controls.Find("lblResult_No", True).Select(Function(c) c.Text))
                                                  End Sub)
         Assert.Contains("AuthRestoreWizard", asked)
-        Assert.Equal("UserAuthAndTrack", texts.First())
+        Assert.Equal(Library.CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", ""), texts.First())
         Assert.NotEqual(Library.CResource.GetResource("Message_WriteError", "", ""), texts.Last())
 
         ' The restore deleted the device's users and tracks and registered the window's again.
