@@ -28,6 +28,9 @@ Namespace GUI.Setting.Authentication.AuthServer
         Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DeviceInfo)
             cmbType.Items.AddRange(New Object() {"ActiveDirectory", "Ntlm", "Ntlmv2", "Nds", "Ldap", "NdsOverTcpIp"})
             cmbType.SelectedIndex = 0
+            ' The list keeps the types as the data names them and shows each by its ServerType_ text.
+            cmbType.FormattingEnabled = True
+            AddHandler cmbType.Format, Sub(sender As Object, e As ListControlConvertEventArgs) e.Value = Library.CResource.GetResource("ServerType_" & CStr(e.ListItem), "", "")
             Me.Name = "FSelectMode"
             Me.Text = _ParameterInfo.MessageBoxTitle
             Me.Controls.Add(cmbType)
@@ -86,7 +89,7 @@ Namespace GUI.Setting.Authentication.AuthServer
 
         Protected Sub AddField(ByVal strName As String, ByVal objGet As Func(Of ServerInfo, String), ByVal objSet As Action(Of ServerInfo, String))
             Dim intTop As Integer = 36 + 28 * myFields.Count
-            Me.Controls.Add(New Label With {.Text = strName, .Left = 12, .Top = intTop + 3, .Width = 110})
+            Me.Controls.Add(New Label With {.Text = Library.CResource.GetResource("AuthServer_" & strName, "", ""), .Left = 12, .Top = intTop + 3, .Width = 110})
             Dim txtField As New TextBox With {.Name = "txt" & strName, .Left = 126, .Top = intTop, .Width = 150}
             Me.Controls.Add(txtField)
             AddHandler Me.Load, Sub() txtField.Text = objGet(myEditAuthenticationServerInfo)
