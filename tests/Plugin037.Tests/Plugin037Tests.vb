@@ -206,6 +206,9 @@ Public Class Plugin037Tests
         Assert.DoesNotContain("Imported desk", wrongKey.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).Select(Function(a) a.Name))
 
         Dim rightKey As FDeviceView = Open(NewPlugin())
+        ' An auth restore first leaves the device's auth settings otherwise than the backup holds them.
+        ShowFunction(rightKey, CMitaLioTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Answering(Sub() ClickMenu(rightKey, "MenuItem_0_6"))
         ShowFunction(rightKey, CMitaLioTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
         Answering(Sub() ClickMenu(rightKey, "MenuItem_0_3_0"), Sub(dialog) ChooseBackup(dialog, backup, CryptoKey))
         ' The backup's entries are marked to write, and Write sends them.

@@ -369,6 +369,13 @@ Namespace GUI.Main
             Dim result As Boolean
             If sender Is mnuFileImportFromFile Then
                 result = import.ExecuteImportAddress(device, Me.TargetDeviceManagementInfo, m_Plugin.HelpFolderPath, "")
+                ' Only the file's address book is imported: the auth settings stay the window's, which
+                ' the write checks the device against (DeviceDataB01).
+                If result Then
+                    device.DeviceData.Authentication = Me.TargetDevice.DeviceData.Authentication
+                    device.DeviceDataB01.Authentication = Me.TargetDevice.DeviceDataB01.Authentication
+                    device.DeviceDataB02.Authentication = Me.TargetDevice.DeviceDataB02.Authentication
+                End If
             Else
                 result = import.ExecuteImportAuthSetting(device, Me.TargetDevice, Me.TargetDeviceManagementInfo, m_Plugin.HelpFolderPath)
                 ' The backup's settings stand over the device as this window read it, which the auth
