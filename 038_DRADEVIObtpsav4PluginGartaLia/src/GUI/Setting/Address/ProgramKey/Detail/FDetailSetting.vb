@@ -53,6 +53,7 @@ Namespace GUI.Setting.Address.ProgramKey.Detail
             Me.Controls.AddRange(New Control() {chkEnable_Acs, btnOK, btnCancel})
             Me.AcceptButton = btnOK
             Me.CancelButton = btnCancel
+            Me.Text = strTitle
             chkEnable_Acs.Text = strTitle
         End Sub
 
