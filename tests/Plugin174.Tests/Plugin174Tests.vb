@@ -394,8 +394,17 @@ Public Class Plugin174Tests
         Assert.Contains("FWizardMain", asked)
         Assert.Equal(CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, view.TargetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
 
+        ' Then a user edited in the same window is written.
+        Dim userView As Form = ShowFunction(view, CIT5Ph33PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Dim users As ListView = Find(Of ListView)(userView, "lstUser")
+        users.Items(Column(users, 1).ToList().IndexOf("bob")).Selected = True
+        Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(userView, "btnEdit_AcsD").PerformClick(),
+                                          Sub(dialog) Find(Of TextBox)(dialog, "txtPassword").Text = "bob-2026"))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
         Dim reopened As FDeviceView = Open(NewPlugin())
         Assert.Equal(CAuthSetting.EAuthModeSimple_MideVan.UserAuthAndTrack, reopened.TargetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode_MideVan)
+        Assert.Equal("bob-2026", reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Single(Function(u) u.AuthUserSetting.UserName = "bob").AuthUserSetting.Password)
         ' The mode with users and tracks came with the wizard's count of users on the device.
         Assert.Equal("1", reopened.TargetDevice.DeviceDataB02.Authentication.AuthSetting.AuthMode.AssignedAuthUser)
     End Sub

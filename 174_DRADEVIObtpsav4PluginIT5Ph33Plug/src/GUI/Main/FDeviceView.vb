@@ -429,14 +429,13 @@ Namespace GUI.Main
 
         ''' <summary>
         ''' Changes the device's authentication mode through the change-auth-mode wizard (offered on
-        ''' the auth root) and shows what the device holds after it.
+        ''' the auth root), then loads what the device holds after it.
         ''' </summary>
         Private Sub ChangeAuthMode(ByVal sender As Object, ByVal e As EventArgs) Handles mnuAuthModeChange.Click
             Dim wizard As New ChangeAuthMode.CWizardControl(Me.TargetDeviceManagementInfo, Me.TargetDevice, GetTemplate(), Me, Me.LogFolderPath, m_Plugin.DataFolderPath, m_Plugin.CryptoKey, m_Plugin.MessageBoxTitle, m_Plugin.HelpFolderPath)
             If Not wizard.Execute() Then Return
             Me.TargetDeviceManagementInfo = wizard.ResultManagementInfo
-            Me.TargetDevice = wizard.ResultDevice
-            BuildFunctionTree()
+            LoadDevice()
         End Sub
 
         Private Sub EditMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditAdd.Click, mnuEditModify.Click, mnuEditRemove.Click, mnuEditCopy.Click, mnuEditPaste.Click, mnuEditSearch.Click, mnuEditSetDefault.Click, mnuListColumnSetting.Click
