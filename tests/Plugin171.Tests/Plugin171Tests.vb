@@ -136,6 +136,20 @@ Public Class Plugin171Tests
     End Sub
 
     <Fact>
+    Public Sub PageNameEditedOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim pageView As Form = ShowFunction(view, CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressPageName, "MfpPageNameSetting")
+        Dim pages As ListView = Find(Of ListView)(pageView, "lstTitle")
+        pages.Items(0).Selected = True
+        Assert.Equal({"FPageNameEdit"}, Answering(Sub() Find(Of Button)(pageView, "btnEdit_AcsD").PerformClick(),
+                                                  Sub(dialog) Find(Of TextBox)(dialog, "txtName").Text = "Front desk"))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal("Front desk", reopened.TargetDevice.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(0).Name)
+    End Sub
+
+    <Fact>
     Public Sub ProgramKeyMadeOnItsPageThroughItsEditorIsWrittenAndReadBack()
         Dim view As FDeviceView = Open(NewPlugin())
         Dim keyView As Form = ShowFunction(view, CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressProgramType, "MfpProgramKeySetting")
