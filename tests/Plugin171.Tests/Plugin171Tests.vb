@@ -105,6 +105,7 @@ Public Class Plugin171Tests
 
         Dim abbrView As Form = ShowFunction(view, CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
         Assert.Equal({"Sales", "Support", "Accounts"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
+        Assert.Equal({"sales@example.com", "support@example.com", "accounts@example.com"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(4).Text))
         ' The users', tracks' and device's pages open on the loaded data.
         ShowFunction(view, CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
         ShowFunction(view, CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
