@@ -442,17 +442,20 @@ Namespace Wizard.user.editor
     ''' <summary>
     ''' Shows the enrolment dialog that LoadJoumonForm gave (Nothing: not installed) for the user
     ''' name and registered templates of ht and, after OK, puts the templates it captured into ht
-    ''' under the names the edit reads (UserTemplate, MatchingTemplate, Result).
+    ''' under the names the edit reads (UserTemplate, MatchingTemplate, Result). The dialog is
+    ''' disposed once it has closed.
     ''' </summary>
     Private Function showJoumonForm(ByVal dialog As Bt.Library.UserAuth.BiometricPlugin.IJoumonForm, ByVal ht As Hashtable) As Boolean
       If dialog Is Nothing Then Return False
-      dialog.UserName = Convert.ToString(ht.Item("UserName"))
-      dialog.StoredTemplateList = DirectCast(ht.Item("TemplateList"), Specialized.StringCollection)
-      If dialog.ShowDialog(Me) <> DialogResult.OK Then Return False
-      ht.Item("UserTemplate") = dialog.CapturedStoreTemplate
-      ht.Item("MatchingTemplate") = dialog.CapturedMatchTemplate
-      ht.Item("Result") = True
-      Return True
+      Using DirectCast(dialog, IDisposable)
+        dialog.UserName = Convert.ToString(ht.Item("UserName"))
+        dialog.StoredTemplateList = DirectCast(ht.Item("TemplateList"), Specialized.StringCollection)
+        If dialog.ShowDialog(Me) <> DialogResult.OK Then Return False
+        ht.Item("UserTemplate") = dialog.CapturedStoreTemplate
+        ht.Item("MatchingTemplate") = dialog.CapturedMatchTemplate
+        ht.Item("Result") = True
+        Return True
+      End Using
     End Function
 
     Private Function getDLLPath() As String
