@@ -94,26 +94,19 @@ Partial Public Class BulkMaintenanceTests
     End Sub
 
     ''' <summary>
-    ''' The finger on the reader stand-in (PSA_JOUMON_FINGER), enrolled in 095's dialog, which 004 loads from the program's
-    ''' runtime folder beside the running executable (here the test runner's: the program's folder is linked there, as
-    ''' the program's install holds it).
+    ''' A finger on the reader stand-in (the file PSA_JOUMON_FINGER names), enrolled in 095's dialog, which 004 loads from
+    ''' the program's runtime folder beside the running executable (here the test runner's: the program's folder is
+    ''' linked there, as the program's install holds it).
     ''' </summary>
-    <Fact>
-    Public Sub AFingerEnrolledInTheUserEditorIsOnBothDevices()
-        UseDevices("device-finger.xml")
+    Private Sub WithFingerReader(ByVal run As Action(Of String))
         Dim finger As String = Path.Combine(m_Folder, "finger")
-        File.WriteAllText(finger, "vein pattern of alice's index finger")
         Environment.SetEnvironmentVariable("PSA_JOUMON_FINGER", finger)
         Dim installed As String = Path.Combine(Windows.Forms.Application.StartupPath, "plugins", "PSDA")
         Dim runtime As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "DRADEVIObtpsdaCoreDeviceManager", "Debug", "plugins", "PSDA", "runtime"))
         Directory.CreateDirectory(installed)
         System.Diagnostics.Process.Start("ln", "-sfn """ & runtime & """ """ & Path.Combine(installed, "runtime") & """").WaitForExit()
         Try
-            Using driver As New WizardDriver With {.AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD, .UserAuthButton = "btnBioRead101_Acs"}
-                Dim trace As String = RunUserWizard(driver)
-                Dim templates As IEnumerable(Of String) = m_Devices.Select(Function(device) AuthData(device, Function(d) d.AuthDataBio)("alice"))
-                Assert.True(Not String.IsNullOrEmpty(templates(0)) AndAlso templates.Distinct().Count() = 1, trace)
-            End Using
+            run(finger)
         Finally
             System.Diagnostics.Process.Start("rm", "-f """ & Path.Combine(installed, "runtime") & """").WaitForExit()
             For Each folder As String In {installed, Path.GetDirectoryName(installed)}
@@ -121,6 +114,39 @@ Partial Public Class BulkMaintenanceTests
             Next
             Environment.SetEnvironmentVariable("PSA_JOUMON_FINGER", Nothing)
         End Try
+    End Sub
+
+    ''' <summary>The template each stand-in holds for the user.</summary>
+    Private Function Templates(ByVal user As String) As String()
+        Return m_Devices.Select(Function(device) AuthData(device, Function(d) d.AuthDataBio)(user)).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub AFingerEnrolledInTheUserEditorIsOnBothDevices()
+        UseDevices("device-finger.xml")
+        WithFingerReader(
+            Sub(finger)
+                File.WriteAllText(finger, "vein pattern of alice's index finger")
+                Using driver As New WizardDriver With {.AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD, .UserAuthButton = "btnBioRead101_Acs"}
+                    Dim trace As String = RunUserWizard(driver)
+                    Dim alice As String() = Templates("alice")
+                    Assert.True(Not String.IsNullOrEmpty(alice(0)) AndAlso alice.Distinct().Count() = 1, trace)
+                End Using
+            End Sub)
+    End Sub
+
+    ''' <summary>A finger enrolled for alice is refused for bob in the same wizard (095's duplicate message); bob gets none.</summary>
+    <Fact>
+    Public Sub AFingerEnrolledForOneUserIsRefusedForAnotherInTheSameWizard()
+        UseDevices("device-finger.xml")
+        WithFingerReader(
+            Sub(finger)
+                File.WriteAllText(finger, "vein pattern of alice's index finger")
+                Using driver As New WizardDriver With {.AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD, .UserAuthButton = "btnBioRead101_Acs", .UserAuthUsers = 2}
+                    Dim trace As String = RunUserWizard(driver)
+                    Assert.True(driver.Messages.Contains("This finger is already registered.") AndAlso Not String.IsNullOrEmpty(Templates("alice")(0)) AndAlso Templates("bob").All(Function(t) String.IsNullOrEmpty(t)), trace)
+                End Using
+            End Sub)
     End Sub
 
 End Class

@@ -37,11 +37,13 @@ Friend Class WizardDriver
     ''' <summary>Whether the track editor's Sync box is ticked (the track then written to every device).</summary>
     Public TrackSync As Boolean
     ''' <summary>
-    ''' The user editor's card or finger button that the user wizard's editor presses for the first user listed (its tab
-    ''' shown, the first card kind listed picked): btnRead_ICCard_Acs, btnInput_ICCard_Acs (which types CardId),
-    ''' btnBioRead101_Acs; the editor's OK once it is on top again.
+    ''' The user editor's card or finger button that the user wizard's editor presses for each of the first UserAuthUsers
+    ''' users listed, one after another (its tab shown, the first card kind listed picked): btnRead_ICCard_Acs,
+    ''' btnInput_ICCard_Acs (which types CardId), btnBioRead101_Acs; the editor's OK once it is on top again.
     ''' </summary>
     Public UserAuthButton As String = ""
+    Public UserAuthUsers As Integer = 1
+    Private m_Edited As Integer
     Public CardId As String = ""
     ''' <summary>Whether the user wizard's edit page imports card IDs (FeliCa) from FilePath for the users listed.</summary>
     Public ImportCards As Boolean
@@ -127,7 +129,7 @@ Friend Class WizardDriver
                         Dim cards As ListView = CType(Find(dialog, "lstICCardSetting"), ListView)
                         If cards IsNot Nothing AndAlso cards.Items.Count > 0 Then cards.Items(0).Selected = True
                         Click(dialog, button)
-                    ElseIf m_Done.Add(UserAuthButton) Then
+                    ElseIf m_Done.Add(Find(dialog, UserAuthButton)) Then
                         Click(dialog, Find(dialog, "btnOK"))
                     End If
                     Return
@@ -145,11 +147,12 @@ Friend Class WizardDriver
                 Find(dialog, "txtCardId").Text = CardId
                 Click(dialog, Find(dialog, "btnOK"))
             Case "JoumonMainForm"
-                ' 095's finger enrolment: Start while it is enabled (one capture each), then OK
-                If Find(dialog, "btnStart").Enabled Then
-                    Click(dialog, Find(dialog, "btnStart"))
-                ElseIf Find(dialog, "btnOK").Enabled AndAlso m_Done.Add(dialog) Then
-                    Click(dialog, Find(dialog, "btnOK"))
+                ' 095's finger enrolment: Start while it is enabled (one capture each, three in all), then OK; Cancel
+                ' where the three captures enrolled nothing (a finger refused)
+                If Find(dialog, "btnOK").Enabled Then
+                    If m_Done.Add(dialog) Then Click(dialog, Find(dialog, "btnOK"))
+                ElseIf Find(dialog, "btnStart").Enabled Then
+                    Click(dialog, Find(dialog, If(Enumerable.Range(1, 3).Any(Function(n) m_Done.Add(Tuple.Create(dialog, n))), "btnStart", "btnCancel")))
                 End If
             Case "FSelectICCardType"
                 If Not m_Done.Add(dialog) Then Return
@@ -207,6 +210,18 @@ Friend Class WizardDriver
                 Dim page As Control = Find(dialog, "pnlClient_No").Controls(0)
                 ' 004's device page, shown while the wizard asks the devices' networks, is filled once they answer
                 If page.GetType().Name = "SelectDevice" AndAlso CType(Find(page, "ltvDeviceList"), ListView).Items.Count = 0 Then Return
+                ' the user wizard's edit page opens its first UserAuthUsers users in the editor, one after another
+                Dim userEdit As Control = If(UserAuthButton.Length > 0, Find(page, "btnEdit_Acs"), Nothing)
+                If userEdit IsNot Nothing AndAlso m_Edited < UserAuthUsers Then
+                    Dim users As ListView = CType(Find(page, "ltvDeviceList"), ListView)
+                    For Each item As ListViewItem In users.Items
+                        item.Selected = item.Index = m_Edited
+                    Next
+                    GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(users, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+                    m_Edited += 1
+                    Click(dialog, userEdit)
+                    Return
+                End If
                 ' a page that works on the devices (004's load pages) offers Cancel once they have answered
                 If page.GetType().Name = CancelOn AndAlso Not Find(dialog, "btnCancel").Enabled Then Return
                 If m_Done.Add(page) Then
@@ -229,7 +244,6 @@ Friend Class WizardDriver
                     ' appends NewUser; the track wizard's edit page opens TrackName's row (or a new track) in its editor, the
                     ' address-book wizard's (and, with NewName, the user wizard's) its first entry.
                     Dim edit As Control = If(NewTrackName.Length > 0, Find(page, If(TrackName.Length > 0, "btnEdit_Acs", "btnAppend_Acs")), If(NewName.Length > 0, Find(page, "btnEdit_Acs"), Nothing))
-                    If UserAuthButton.Length > 0 Then edit = Find(page, "btnEdit_Acs")
                     Dim pick As Control = If(Find(page, "btnSelect_Acs"), If(NewUser.Length > 0, Find(page, "btnAppend_Acs"), If(ImportCards, Find(page, "btnImportICCard"), If(FilePath.Length > 0, Find(page, "btnImportFromFile_Acs"), edit))))
                     Dim list As ListView = CType(If(Find(page, "lstDevice"), If(pick IsNot Nothing, Find(page, "ltvDeviceList"), Nothing)), ListView)
                     If list IsNot Nothing Then

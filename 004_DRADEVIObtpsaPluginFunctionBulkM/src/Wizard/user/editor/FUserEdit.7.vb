@@ -305,7 +305,7 @@ Namespace Wizard.user.editor
             ' Bit 1 of EnableAuthDevice selects the users that receive the Au101 template. Users
             ' already marked Modify receive it too, whatever their bits.
             If (myEnableAuthDevice And 1) = 1 OrElse ui.EditFlag = EEditFlag.Modify Then
-              ui.UserAuthData.EditFlag = EEditFlag.Unchanged
+              ui.UserAuthData.EditFlag = EEditFlag.Modify
               ui.UserAuthData.BioEditFlag = EEditFlag.Unchanged   '共通プロパティ分新たに加える。
               ui.UserAuthData.DeviceAuthMethod = "BiometricAuth"
               'テンプレートを保存する
