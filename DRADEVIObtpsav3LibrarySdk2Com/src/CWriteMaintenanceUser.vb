@@ -32,7 +32,7 @@ Public Class CWriteMaintenanceUser
     ''' A user's card ID or finger template of the kind the device authenticates with (a FeliCa or
     ''' MIFARE card, the first or second (Au102) biometric reader), as bulk maintenance (004) marks
     ''' its per-kind data: deleted (Delete), or set where it holds data that the editor, the card-ID
-    ''' import or a sync gave it (Replace, Modify, Unchanged: a finger just enrolled, Insert, Append).
+    ''' import or a sync gave it (Replace, Modify, Unchanged: a FeliCa card or Au102 finger just read, Insert, Append).
     ''' A user the device has not numbered yet has none written.
     ''' </summary>
     Private Function WriteAuthData(ByVal user As CUserInfo, ByVal reader As Device.AdminSetting.Permanent.CAuthDeviceSetting) As Boolean

@@ -149,4 +149,24 @@ Partial Public Class BulkMaintenanceTests
             End Sub)
     End Sub
 
+    ''' <summary>A user who has a finger enrolls another in a later wizard: the new template replaces the old on both devices.</summary>
+    <Fact>
+    Public Sub AFingerEnrolledAgainReplacesTheUsersTemplate()
+        UseDevices("device-finger.xml")
+        WithFingerReader(
+            Sub(finger)
+                Dim before As String = ""
+                Dim trace As String = ""
+                For Each vein As String In {"vein pattern of alice's index finger", "vein pattern of alice's middle finger"}
+                    File.WriteAllText(finger, vein)
+                    Using driver As New WizardDriver With {.AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD, .UserAuthButton = "btnBioRead101_Acs"}
+                        before = Templates("alice")(0)
+                        trace = RunUserWizard(driver)
+                    End Using
+                Next
+                Dim alice As String() = Templates("alice")
+                Assert.True(Not String.IsNullOrEmpty(before) AndAlso alice(0) <> before AndAlso alice.Distinct().Count() = 1, trace)
+            End Sub)
+    End Sub
+
 End Class

@@ -306,10 +306,13 @@ Namespace Wizard.user.editor
             ' already marked Modify receive it too, whatever their bits.
             If (myEnableAuthDevice And 1) = 1 OrElse ui.EditFlag = EEditFlag.Modify Then
               ui.UserAuthData.EditFlag = EEditFlag.Modify
-              ui.UserAuthData.BioEditFlag = EEditFlag.Unchanged   '共通プロパティ分新たに加える。
+              ui.UserAuthData.BioEditFlag = EEditFlag.Modify   '共通プロパティ分新たに加える。
               ui.UserAuthData.DeviceAuthMethod = "BiometricAuth"
               'テンプレートを保存する
               ui.UserAuthData.AuthDataBio = Convert.ToString(res.Item("UserTemplate"))
+              ' The generic AuthData carries it too, as the card reads carry their IDs: the wizard's
+              ' change check compares that one, so a finger enrolled again is written.
+              ui.UserAuthData.AuthData = ui.UserAuthData.AuthDataBio
               ui.UserAuthData.AuthDataBioMatch = Convert.ToString(res.Item("MatchingTemplate"))
               ui.UserAuthData.BiometricAuthDeviceType = "Au101"
               ' A user already marked Modify keeps that flag, and every other matched user is set
