@@ -316,11 +316,8 @@ Public Class Plugin038Tests
     <Fact>
     Public Sub ProgramKeyWithAnEMailDestinationAndItsSMimeCertificateIsWrittenAndReadBack()
         Dim view As FDeviceView = Open(NewPlugin())
-        Dim keyView As Form = ShowFunction(view, CGartaLiaTypes.FunctionTreeNodeType.AddressProgramType, "MfpProgramKeySetting")
-        ' The user clicks the first (free) key: its mouse-up turns the page's buttons on.
-        Dim keys As ListView = Find(Of ListView)(keyView, "lstProgramKey")
-        keys.Items(0).Selected = True
-        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(keys, {New MouseEventArgs(MouseButtons.Left, 1, 4, 4, 0)})
+        ' The user clicks the first (free) key.
+        Dim keyView As Form = ClickProgramKey(view, 0)
         ' A free key: its send mode first (e-mail), then its editor, where the user names it, turns
         ' its scan settings on, loads the certificate with the S/MIME button and presses OK (each
         ' button in turn made the dialog's default one, which the answering presses).
@@ -351,6 +348,47 @@ Public Class Plugin038Tests
         Assert.Equal("Email", key.SendConfiguration.AddressInfo.SendMode)
         Assert.Equal("lab@example.com", key.SendConfiguration.AddressInfo.EmailMode.ToInfo)
         Assert.Equal(File.ReadAllBytes(certificate), key.SendConfiguration.AddressInfo.SmimeSetting.CertData)
+    End Sub
+
+    ''' <summary>Shows the program-key page and clicks a key, as the user does: its mouse-up turns the page's buttons on.</summary>
+    Private Shared Function ClickProgramKey(ByVal view As FDeviceView, ByVal index As Integer) As Form
+        Dim keyView As Form = ShowFunction(view, CGartaLiaTypes.FunctionTreeNodeType.AddressProgramType, "MfpProgramKeySetting")
+        Dim keys As ListView = Find(Of ListView)(keyView, "lstProgramKey")
+        keys.Items(index).Selected = True
+        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(keys, {New MouseEventArgs(MouseButtons.Left, 1, 4, 4, 0)})
+        Return keyView
+    End Function
+
+    <Fact>
+    Public Sub ProgramKeyMadeOnAFreeKeyKeepsItsNumberAndIsRenamedInPlace()
+        ' Key 003 (the stand-in holds none) gets an e-mail destination, a name and its scan settings
+        ' (the model is monochrome; each of the editor's buttons in turn made its default one).
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim keyView As Form = ClickProgramKey(view, 2)
+        Dim steps As New Queue(Of String)({"btnScanSetting_AcsD", "btnOK"})
+        Answering(Sub() Find(Of Button)(keyView, "btnEdit_AcsD").PerformClick(),
+                  Sub(dialog)
+                      Select Case dialog.Name
+                          Case "FSelectMode"
+                              Find(Of RadioButton)(dialog, "rdoEmail_Acs").Checked = True
+                          Case "FSingleEdit"
+                              Find(Of GUI.UserComponent.PsaInputText)(dialog, "txtName").Text = "Lab mail"
+                              Find(Of GUI.UserComponent.PsaInputText)(Find(Of GUI.Setting.Address.UserControl.UCtlEmail)(dialog, "ctlEmail"), "txtAddress").Text = "lab@example.com"
+                              dialog.AcceptButton = Find(Of Button)(dialog, steps.Dequeue())
+                          Case "FScanSetting"
+                              Find(Of CheckBox)(dialog, "chkEnable_Acs").Checked = True
+                      End Select
+                  End Sub)
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+        Dim names As Func(Of List(Of String)) = Function() Open(NewPlugin()).TargetDevice.DeviceData.Address.ProgramKeyCollection.Cast(Of CProgramKey).Take(4).Select(Function(k) k.Name).ToList()
+        Assert.Equal({"", "", "Lab mail", ""}, names())
+
+        ' Opened again, the key is renamed in its editor and written.
+        view = Open(NewPlugin())
+        keyView = ClickProgramKey(view, 2)
+        Answering(Sub() Find(Of Button)(keyView, "btnEdit_AcsD").PerformClick(), Sub(dialog) Find(Of GUI.UserComponent.PsaInputText)(dialog, "txtName").Text = "Lab archive")
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+        Assert.Equal({"", "", "Lab archive", ""}, names())
     End Sub
 
     <Fact>

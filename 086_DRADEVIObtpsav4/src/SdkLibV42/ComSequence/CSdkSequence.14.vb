@@ -622,9 +622,9 @@ Namespace SdkLibV42.ComSequence
 			Dim timeOut As Integer = 1000
 			Dim reqXml As String
 			Dim respXml As String
-			' Result is sent as the Auto value, so program keys go with Auto true. Group writes
-			' send false. OverWrite is true in both cases.
-			Dim Result As Boolean = True
+			' Result is sent as the Auto value: each key is written to its own number (an edited
+			' key overwrites itself), as group writes do. OverWrite is true in both cases.
+			Dim Result As Boolean = False
 			Dim Overwrite As Boolean = True
 
 			Dim pgData As CProgramKey
