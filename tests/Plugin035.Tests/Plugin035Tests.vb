@@ -1,4 +1,4 @@
-Imports PluginDefine = DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
+﻿Imports PluginDefine = DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address
 Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common
@@ -210,6 +210,39 @@ Public Class Plugin035Tests
         Dim reopened As FDeviceView = Open(NewPlugin())
         Assert.Equal({"Sales", "Service desk", "Accounts"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
         Assert.Equal({"alice", "robert"}, UserNames(reopened))
+    End Sub
+
+    <Fact>
+    Public Sub FreeSpeedDialsGivenAnEmailAddressAndAFaxNumberAreWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim abbrView As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Dim dials As ListView = Find(Of ListView)(abbrView, "lstDial")
+        ' Two free numbers (the stand-in holds 1 to 3): each first asks its send mode, then the speed-dial
+        ' editor shows that mode's destination page, where the user names it and types the destination.
+        For Each entry In {New With {.Index = 3, .Mode = "Email", .Name = "Lab mail", .Box = "txtAddress", .Value = "lab@example.com"},
+                           New With {.Index = 4, .Mode = "Fax", .Name = "Lab fax", .Box = "txtNumber", .Value = "0123456789"}}
+            dials.SelectedItems.Clear()
+            dials.Items.Cast(Of ListViewItem).Single(Function(i) CInt(i.Tag) = entry.Index).Selected = True
+            Assert.Equal({"FSelectMode", "FSingleEdit"}, Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(),
+                                                                  Sub(dialog)
+                                                                      If dialog.Name = "FSelectMode" Then
+                                                                          Dim modes As ComboBox = Find(Of ComboBox)(dialog, "cmbSendMode")
+                                                                          modes.SelectedItem = Assert.Single(modes.Items.Cast(Of String), Function(m) m = entry.Mode)
+                                                                      Else
+                                                                          Find(Of TextBox)(dialog, "txtName").Text = entry.Name
+                                                                          Assert.Single(dialog.Controls.Find(entry.Box, True)).Text = entry.Value
+                                                                      End If
+                                                                  End Sub))
+        Next
+        view.SetMenuEnabled()
+        Answering(Sub() Assert.True(view.WriteDevice()))
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Dim abbrs As CAbbrCollection = reopened.TargetDevice.DeviceData.Address.AbbrCollection
+        Assert.Equal({"Sales", "Support", "Accounts", "Lab mail", "Lab fax"}, Registered(abbrs))
+        Assert.Equal("lab@example.com", abbrs(3).SendConfiguration.AddressInfo.EmailMode.ToInfo)
+        Assert.Equal("Fax", abbrs(4).SendConfiguration.AddressInfo.SendMode)
+        Assert.Equal("0123456789", abbrs(4).SendConfiguration.AddressInfo.FaxMode.PhoneNumber)
     End Sub
 
     <Fact>

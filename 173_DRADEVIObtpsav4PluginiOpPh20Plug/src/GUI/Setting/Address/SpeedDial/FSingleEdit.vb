@@ -13,33 +13,49 @@ Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 
 Namespace GUI.Setting.Address.SpeedDial
     ''' <summary>
-    ''' The speed-dial editor: the entry's name and search key. OK keeps the edit in EditAbbr.
+    ''' The speed-dial editor: the entry's name, search key, who may refer to it and its destination,
+    ''' shown in the page of its send mode (the program-key editor's destination pages). OK keeps the
+    ''' edit in EditAbbr.
     ''' </summary>
     Public Class FSingleEdit
         Inherits Form
 
         Friend ToolTip1 As New ToolTip
         Friend lblName As New Label With {.Name = "lblName", .Left = 12, .Top = 16, .AutoSize = True}
-        Friend txtName As New TextBox With {.Name = "txtName", .Left = 140, .Top = 12, .Width = 220}
+        Friend txtName As New TextBox With {.Name = "txtName", .Left = 176, .Top = 12, .Width = 400}
         Friend lblSearchKey As New Label With {.Name = "lblSearchKey", .Left = 12, .Top = 48, .AutoSize = True}
-        Friend txtSearchKey As New TextBox With {.Name = "txtSearchKey", .Left = 140, .Top = 44, .Width = 220}
-        Friend WithEvents btnOK_Acs As New Button With {.Name = "btnOK_Acs", .Left = 180, .Top = 84, .Width = 88}
-        Friend btnCancel_Acs As New Button With {.Name = "btnCancel_Acs", .Left = 276, .Top = 84, .Width = 88, .DialogResult = DialogResult.Cancel}
+        Friend txtSearchKey As New TextBox With {.Name = "txtSearchKey", .Left = 176, .Top = 44, .Width = 400}
+        Friend lblRefer As New Label With {.Name = "lblRefer", .Left = 12, .Top = 80, .AutoSize = True}
+        Friend WithEvents btnReferenceSet As New Button With {.Name = "btnReferenceSet", .Left = 488, .Top = 74, .Width = 88}
+        Friend pnlAddress As New Panel With {.Name = "pnlAddress", .Left = 0, .Top = 104, .Width = 590, .Height = 300, .AutoScroll = True}
+        Friend lblNecessary As New Label With {.Name = "lblNecessary", .Left = 12, .Top = 418, .AutoSize = True}
+        Friend WithEvents btnOK_Acs As New Button With {.Name = "btnOK_Acs", .Left = 392, .Top = 412, .Width = 88}
+        Friend btnCancel_Acs As New Button With {.Name = "btnCancel_Acs", .Left = 488, .Top = 412, .Width = 88, .DialogResult = DialogResult.Cancel}
+        Friend ctlEmail As UserControl.UCtlEmail
+        Friend ctlFax As UserControl.UCtlFax
+        Friend ctlSmb As UserControl.UCtlSmb
+        Friend ctlFtp As UserControl.UCtlFtp
+        Friend ctlWebDav As UserControl.UCtlWebDav
+        Friend ctlIfax As UserControl.UCtlIfax
         Private myEditAbbr As MfpData.Device.Address.CAbbr
+        Private ReadOnly myParameterInfo As CParameterInfo
+        Private ReadOnly myDeviceInfo As MfpData.CDevice
+
+        ''' <summary>The entry as the device holds it, before this edit.</summary>
+        Public Property OriginalAbbr() As MfpData.Device.Address.CAbbr
 
         Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As MfpData.CDevice)
+            myParameterInfo = _ParameterInfo
+            myDeviceInfo = _DeviceInfo
             Me.Name = "FSingleEdit"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
-            Me.ClientSize = New Drawing.Size(380, 124)
-            Me.Controls.AddRange(New Control() {lblName, txtName, lblSearchKey, txtSearchKey, btnOK_Acs, btnCancel_Acs})
+            Me.ClientSize = New Drawing.Size(590, 448)
+            Me.Controls.AddRange(New Control() {lblName, txtName, lblSearchKey, txtSearchKey, lblRefer, btnReferenceSet, pnlAddress, lblNecessary, btnOK_Acs, btnCancel_Acs})
             Me.AcceptButton = btnOK_Acs
             Me.CancelButton = btnCancel_Acs
-            CFormUtility.SetControlStyle(Me, ToolTip1)
         End Sub
 
 #If DENEBRENNEVOPH10PLUGIN Then
-        Public Property OriginalAbbr() As MfpData.Device.Address.CAbbr
-
         Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As MfpData.CDevice, ByVal _IsVLANCall As Boolean)
             Me.New(_ParameterInfo, _DeviceInfo)
         End Sub
@@ -56,9 +72,117 @@ Namespace GUI.Setting.Address.SpeedDial
             End Set
         End Property
 
+        ''' <summary>The pages set the entry, then the original beside it: the destination is shown once both are.</summary>
+        Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+            ObjectToGUI_AddressInfo()
+            CFormUtility.SetControlStyle(Me, ToolTip1)
+            DispRefer()
+            MyBase.OnLoad(e)
+        End Sub
+
+        ''' <summary>
+        ''' Shows the destination in the page of the entry's send mode; a mode with no page here shows none.
+        ''' </summary>
+        Private Sub ObjectToGUI_AddressInfo()
+            Dim objDefine = Define.Validater.DefAddress_Abbr.SendConfiguration.AddressInfo
+            Dim objPage As Control = Nothing
+            With myEditAbbr.SendConfiguration.AddressInfo
+                Select Case myEditAbbr.WhatIsMySendMode
+                    Case MfpData.Device.Common.CEnumDefine.SendModeType.Email
+                        ctlEmail = New UserControl.UCtlEmail
+#If IT5PH33PLUGIN Or DENEBRENNEVOPH10PLUGIN Then
+                        ctlEmail.InitControl(objDefine.EmailMode, lblNecessary, ToolTip1, myParameterInfo.MessageBoxTitle, myDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.Hdd.IsInstalled)
+#Else
+                        ctlEmail.InitControl(objDefine.EmailMode, lblNecessary, ToolTip1, myParameterInfo.MessageBoxTitle)
+#End If
+                        Dim objOldSmime = If(OriginalAbbr Is Nothing, .SmimeSetting, OriginalAbbr.SendConfiguration.AddressInfo.SmimeSetting)
+                        ctlEmail.ObjectToGUI(.EmailMode, False, False, .SmimeSetting, myEditAbbr.AbbrNo, objOldSmime, Now.ToString())
+                        objPage = ctlEmail
+                    Case MfpData.Device.Common.CEnumDefine.SendModeType.Fax
+                        ctlFax = New UserControl.UCtlFax
+#If DENEBRENNEVOPH10PLUGIN Then
+                        ctlFax.InitControl(objDefine.FaxMode, lblNecessary, ToolTip1, myParameterInfo.IsSupportFax2nd(myDeviceInfo, ""), myParameterInfo.IsSupportPrefixSuffix(myDeviceInfo), myDeviceInfo)
+#Else
+                        ctlFax.InitControl(objDefine.FaxMode, lblNecessary, ToolTip1, myParameterInfo.IsSupportFax2nd(myDeviceInfo, ""))
+#End If
+                        ctlFax.ObjectToGUI(.FaxMode, myEditAbbr.FaxConfiguration.FaxCommonMode)
+                        objPage = ctlFax
+                    Case MfpData.Device.Common.CEnumDefine.SendModeType.Smb
+                        ctlSmb = New UserControl.UCtlSmb
+                        ctlSmb.InitControl(objDefine.SmbMode, lblNecessary, ToolTip1)
+                        ctlSmb.ObjectToGUI(.SmbMode)
+                        objPage = ctlSmb
+                    Case MfpData.Device.Common.CEnumDefine.SendModeType.Ftp
+                        ctlFtp = New UserControl.UCtlFtp
+                        ctlFtp.InitControl(objDefine.FtpServerMode, lblNecessary, ToolTip1)
+                        ctlFtp.ObjectToGUI(.FtpServerMode)
+                        objPage = ctlFtp
+                    Case MfpData.Device.Common.CEnumDefine.SendModeType.WebDav
+                        ctlWebDav = New UserControl.UCtlWebDav
+                        ctlWebDav.InitControl(objDefine.WebDavMode, lblNecessary, ToolTip1)
+                        ctlWebDav.ObjectToGUI(.WebDavMode)
+                        objPage = ctlWebDav
+                    Case MfpData.Device.Common.CEnumDefine.SendModeType.Ifax
+                        ctlIfax = New UserControl.UCtlIfax
+                        ctlIfax.InitControl(objDefine.IfaxMode, lblNecessary, ToolTip1)
+                        ctlIfax.ObjectToGUI(.IfaxMode, myEditAbbr.FaxConfiguration.IfaxMode.Capability)
+                        objPage = ctlIfax
+                End Select
+            End With
+            pnlAddress.Controls.Clear()
+            If objPage IsNot Nothing Then
+                objPage.Name = "ctl" & myEditAbbr.SendConfiguration.AddressInfo.SendMode
+                objPage.Dock = DockStyle.Fill
+                pnlAddress.Controls.Add(objPage)
+            End If
+        End Sub
+
+        ''' <summary>Takes the destination from the page of the entry's send mode.</summary>
+        Private Sub GUIToObject_AddressInfo()
+            With myEditAbbr.SendConfiguration.AddressInfo
+                Select Case myEditAbbr.WhatIsMySendMode
+                    Case MfpData.Device.Common.CEnumDefine.SendModeType.Email
+                        Dim blnSmime As Boolean
+                        ctlEmail.GUIToObject(.EmailMode, .SmimeSetting, blnSmime)
+                        .SmimeData = If(blnSmime, "Exist", "NoExist")
+                    Case MfpData.Device.Common.CEnumDefine.SendModeType.Fax
+                        ctlFax.GUIToObject(.FaxMode, myEditAbbr.FaxConfiguration.FaxCommonMode)
+                    Case MfpData.Device.Common.CEnumDefine.SendModeType.Smb
+                        ctlSmb.GUIToObject(.SmbMode)
+                    Case MfpData.Device.Common.CEnumDefine.SendModeType.Ftp
+                        ctlFtp.GUIToObject(.FtpServerMode)
+                    Case MfpData.Device.Common.CEnumDefine.SendModeType.WebDav
+                        ctlWebDav.GUIToObject(.WebDavMode)
+                    Case MfpData.Device.Common.CEnumDefine.SendModeType.Ifax
+                        ctlIfax.GUIToObject(.IfaxMode, myEditAbbr.FaxConfiguration.IfaxMode.Capability)
+                End Select
+            End With
+        End Sub
+
+        ''' <summary>Shows who may refer to the entry: a level or a group, with its number.</summary>
+        Private Sub DispRefer()
+            With myEditAbbr.ReferLicence
+                If .UseReferLicence = "Group" Then
+                    lblRefer.Text = CResource.GetResource("Referlicence_Name_Group", "", "") & " " & .ReferGroupNo
+                ElseIf .UseReferLicence = "Level" Then
+                    lblRefer.Text = CResource.GetResource("Referlicence_Name_Level", "", "") & " " & .ReferPossibleLevel
+                End If
+            End With
+        End Sub
+
+        Private Sub btnReferenceSet_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnReferenceSet.Click
+            Using objRefer As New UserControl.FSelectRefer(myDeviceInfo, myEditAbbr.ReferLicence, myParameterInfo, "")
+                If objRefer.ShowDialog() = DialogResult.OK Then
+                    myEditAbbr.ReferLicence = objRefer.ReferData
+                    DispRefer()
+                End If
+            End Using
+        End Sub
+
         Private Sub btnOK_Acs_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK_Acs.Click
             myEditAbbr.Name = txtName.Text
             myEditAbbr.SearchKey = txtSearchKey.Text
+            GUIToObject_AddressInfo()
             Me.DialogResult = DialogResult.OK
         End Sub
 
