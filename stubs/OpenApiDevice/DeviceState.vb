@@ -18,7 +18,9 @@
 '     a Delete removes one by key or all (AllItem), a Clear sets the Count elements of one or all
 '     to 0; a message whose family has no element of its own uses the family whose List it names;
 '     with a Wrap attribute a Get returns them inside that element (OpenAPI 1.0's AbbrList).
-'     a Set of <F>List (AppReqSetAbbrList) adds the entries of its list element to family <F>;
+'     a Set of <F>List (AppReqSetAbbrList) adds the entries of its list element to family <F>,
+'     one that sends an entry's fields, its key among them, without the entry (AppReqSetGroupAbbr)
+'     sets that entry;
 '   - a Set that sends one entry's fields without the entry (AppReqSetProgramPageName) changes that
 '     entry of the setting's list whose element has a Key attribute;
 '     with a Max attribute the list takes no entry beyond that many, as a full device refuses it;
@@ -289,6 +291,12 @@ Public Class DeviceState
         End If
         If group.HasAttribute("List") Then
             Dim keyName As String = group.GetAttribute("Key")
+            If Not payload.Exists(Function(f) f.LocalName = group.GetAttribute("List")) AndAlso payload.Exists(Function(f) f.LocalName = keyName) Then
+                ' A Set that sends one entry's fields without the entry (AppReqSetGroupAbbr) is that entry.
+                Dim sentEntry As XmlElement = message.OwnerDocument.CreateElement(group.GetAttribute("List"))
+                payload.ForEach(Sub(f) sentEntry.AppendChild(f.CloneNode(True)))
+                payload = New List(Of XmlElement) From {sentEntry}
+            End If
             Dim reply As New DeviceReply
             For Each entry As XmlElement In payload
                 If entry.LocalName <> group.GetAttribute("List") Then Continue For

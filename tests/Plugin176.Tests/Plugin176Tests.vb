@@ -177,10 +177,21 @@ Public Class Plugin176Tests
     End Sub
 
     <Fact>
-    Public Sub GroupPageOpens()
+    Public Sub GroupMadeOnAFreeSlotOfItsPageIsWrittenAndReadBack()
         Dim view As FDeviceView = Open(NewPlugin())
+        Dim groupView As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AddressGroupType, "MfpGroupSetting")
+        ' The user clicks the first slot (the stand-in holds no group): its mouse-up turns the page's buttons on.
+        Dim groups As ListView = Find(Of ListView)(groupView, "lstGroup")
+        groups.Items(0).Selected = True
+        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(groups, {New MouseEventArgs(MouseButtons.Left, 1, 4, 4, 0)})
+        Assert.Equal({"FSingleEdit"}, Answering(Sub() Find(Of Button)(groupView, "btnEdit_AcsD").PerformClick(),
+                                                Sub(dialog) Find(Of TextBox)(dialog, "txtName").Text = "Team"))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
 
-        Assert.True(ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AddressGroupType, "MfpGroupSetting").Visible)
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Dim team As CGroupAbbr = Assert.Single(reopened.TargetDevice.DeviceData.Address.GroupAbbrCollection.Cast(Of CGroupAbbr), Function(g) g.Name = "Team")
+        Assert.Equal("1", team.GroupAbbrNo)
+        Assert.Equal(CEnumDefine.EEditFlag.Registered, team.EditFlag)
     End Sub
 
     <Fact>
