@@ -138,6 +138,28 @@ Public Class Plugin173Tests
     End Sub
 
     <Fact>
+    Public Sub GroupGivenTwoSpeedDialsAndANameOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim groupView As Form = ShowFunction(view, CiOpPh20PluginTypes.FunctionTreeNodeType.AddressGroupType, "MfpGroupSetting")
+        Dim list As ListView = Find(Of ListView)(groupView, "lstGroup")
+        list.Items(0).Selected = True
+        Assert.Equal({"FSingleEdit"}, Answering(Sub() Find(Of Button)(groupView, "btnEdit_AcsD").PerformClick(),
+                                                Sub(dialog)
+                                                    Find(Of TextBox)(dialog, "txtName").Text = "Front office"
+                                                    Find(Of RadioButton)(dialog, "rdoScan_Acs").Checked = True
+                                                    For Each member As ListViewItem In Find(Of ListView)(dialog, "lstAbbr").Items
+                                                        member.Checked = {"1", "3"}.Contains(CStr(member.Tag))
+                                                    Next
+                                                End Sub))
+        Assert.Equal("Front office", list.Items(0).SubItems(2).Text)
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim group As CGroupAbbr = Open(NewPlugin()).TargetDevice.DeviceData.Address.GroupAbbrCollection(0)
+        Assert.Equal({"Front office", "Scan"}, {group.Name, group.SendGroup})
+        Assert.Equal({"1", "3"}, group.AbbrNoList.Cast(Of String))
+    End Sub
+
+    <Fact>
     Public Sub SpeedDialsOfAnOldDeviceAreAddedToTheFreeNumbersAndWritten()
         ' The old device (stubs/OldDeviceImport): a PI3502 at 127.0.0.1 whose export holds two entries.
         Dim oldDevices As String = Path.Combine(m_Folder, "old")

@@ -9,23 +9,45 @@ Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 
 Namespace GUI.Setting.Address.Group
     ''' <summary>
-    ''' The group editor: the group's name. OK keeps the edit in EditGroupAbbr.
+    ''' The group editor: the group's name, its send group (scan or fax) and its members, the
+    ''' registered speed dials checked in the list (AbbrNoList). OK keeps the edit in EditGroupAbbr.
     ''' </summary>
     Public Class FSingleEdit
         Inherits Form
 
         Friend ToolTip1 As New ToolTip
-        Friend lblName As New Label With {.Name = "lblName", .Left = 12, .Top = 16, .AutoSize = True}
-        Friend txtName As New TextBox With {.Name = "txtName", .Left = 140, .Top = 12, .Width = 220}
-        Friend WithEvents btnOK_Acs As New Button With {.Name = "btnOK_Acs", .Left = 180, .Top = 84, .Width = 88}
-        Friend btnCancel_Acs As New Button With {.Name = "btnCancel_Acs", .Left = 276, .Top = 84, .Width = 88, .DialogResult = DialogResult.Cancel}
+        Friend pnlHeader As New Panel With {.Name = "pnlHeader", .Dock = DockStyle.Top, .Height = 96}
+        Friend lblGroupAbbrNo As New Label With {.Name = "lblGroupAbbrNo", .Left = 12, .Top = 12, .AutoSize = True}
+        Friend txtGroupAbbrNo As New TextBox With {.Name = "txtGroupAbbrNo", .Left = 140, .Top = 8, .Width = 80, .ReadOnly = True}
+        Friend lblName_Acs As New Label With {.Name = "lblName_Acs", .Left = 12, .Top = 40, .AutoSize = True}
+        Friend txtName As New TextBox With {.Name = "txtName", .Left = 140, .Top = 36, .Width = 260}
+        Friend lblSendType As New Label With {.Name = "lblSendType", .Left = 12, .Top = 68, .AutoSize = True}
+        Friend rdoScan_Acs As New RadioButton With {.Name = "rdoScan_Acs", .Left = 140, .Top = 64, .AutoSize = True, .Checked = True}
+        Friend rdoFax_Acs As New RadioButton With {.Name = "rdoFax_Acs", .Left = 260, .Top = 64, .AutoSize = True}
+        Friend lstAbbr As New ListView With {.Name = "lstAbbr", .Dock = DockStyle.Fill, .View = View.Details, .CheckBoxes = True, .FullRowSelect = True}
+        Friend pnlButtons_No As New Panel With {.Name = "pnlButtons_No", .Dock = DockStyle.Bottom, .Height = 40}
+        Friend WithEvents btnOK_Acs As New Button With {.Name = "btnOK_Acs", .Left = 372, .Top = 8, .Width = 88}
+        Friend btnCancel_Acs As New Button With {.Name = "btnCancel_Acs", .Left = 468, .Top = 8, .Width = 88, .DialogResult = DialogResult.Cancel}
         Private myEditGroupAbbr As MfpData.Device.Address.CGroupAbbr
+        Private myParameterInfo As CParameterInfo
+        Private myDeviceInfo As MfpData.CDevice
+
+        ''' <summary>The speed dials the group may hold (the device's, when the page hands none), and the group as the device holds it.</summary>
+        Public Property AbbrCollection() As MfpData.Device.Address.CAbbrCollection
+        Public Property OriginalGroupAbbr() As MfpData.Device.Address.CGroupAbbr
 
         Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As MfpData.CDevice)
+            myParameterInfo = _ParameterInfo
+            myDeviceInfo = _DeviceInfo
             Me.Name = "FSingleEdit"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
-            Me.ClientSize = New Drawing.Size(380, 124)
-            Me.Controls.AddRange(New Control() {lblName, txtName, btnOK_Acs, btnCancel_Acs})
+            Me.ClientSize = New Drawing.Size(568, 400)
+            pnlHeader.Controls.AddRange(New Control() {lblGroupAbbrNo, txtGroupAbbrNo, lblName_Acs, txtName, lblSendType, rdoScan_Acs, rdoFax_Acs})
+            pnlButtons_No.Controls.AddRange(New Control() {btnOK_Acs, btnCancel_Acs})
+            Me.Controls.AddRange(New Control() {lstAbbr, pnlHeader, pnlButtons_No})
+            For Each strColumn As String In {"ListColumn_DialNo", "ListColumn_DialName", "ListColumn_SendMode", "ListColumn_Address"}
+                lstAbbr.Columns.Add(CResource.GetResource(strColumn, "", ""), If(strColumn = "ListColumn_DialNo", 80, 150))
+            Next
             Me.AcceptButton = btnOK_Acs
             Me.CancelButton = btnCancel_Acs
             CFormUtility.SetControlStyle(Me, ToolTip1)
@@ -37,12 +59,35 @@ Namespace GUI.Setting.Address.Group
             End Get
             Set(ByVal value As MfpData.Device.Address.CGroupAbbr)
                 myEditGroupAbbr = value
+                txtGroupAbbrNo.Text = value.DispGroupAbbrNo
                 txtName.Text = value.Name
+                rdoFax_Acs.Checked = value.SendGroup = MfpData.Device.Address.CGroupAbbr.SEND_GROUP_FAX
+                rdoScan_Acs.Checked = Not rdoFax_Acs.Checked
             End Set
         End Property
 
+        ''' <summary>Lists the registered speed dials, the group's members checked.</summary>
+        Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+            If AbbrCollection Is Nothing Then AbbrCollection = myDeviceInfo.DeviceData.Address.AbbrCollection
+            For Each objAbbr As MfpData.Device.Address.CAbbr In AbbrCollection
+                If Not objAbbr.IsEntry Then Continue For
+                Dim item As ListViewItem = lstAbbr.Items.Add(objAbbr.DispAbbrNo)
+                item.SubItems.Add(objAbbr.Name)
+                item.SubItems.Add(myParameterInfo.GetSendModeNameSpeedDial(objAbbr.SendConfiguration.AddressInfo.SendMode))
+                item.SubItems.Add(myParameterInfo.GetAddressPhone(objAbbr.SendConfiguration.AddressInfo, Nothing, Nothing))
+                item.Tag = objAbbr.AbbrNo
+                item.Checked = myEditGroupAbbr.AbbrNoList.Contains(objAbbr.AbbrNo)
+            Next
+            MyBase.OnLoad(e)
+        End Sub
+
         Private Sub btnOK_Acs_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK_Acs.Click
             myEditGroupAbbr.Name = txtName.Text
+            myEditGroupAbbr.SendGroup = If(rdoFax_Acs.Checked, MfpData.Device.Address.CGroupAbbr.SEND_GROUP_FAX, MfpData.Device.Address.CGroupAbbr.SEND_GROUP_SCAN)
+            myEditGroupAbbr.AbbrNoList.Clear()
+            For Each item As ListViewItem In lstAbbr.CheckedItems
+                myEditGroupAbbr.AbbrNoList.Add(CStr(item.Tag))
+            Next
             Me.DialogResult = DialogResult.OK
         End Sub
 
