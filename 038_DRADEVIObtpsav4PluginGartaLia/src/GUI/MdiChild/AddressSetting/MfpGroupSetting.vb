@@ -4,7 +4,7 @@ Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
 
 Namespace GUI.MdiChild.AddressSetting
     ''' <summary>
-    ''' The group list of the address book: one row per registered group; Edit opens the group
+    ''' The group list of the address book: one row per group number, free ones too; Edit opens the group
     ''' editor, Delete marks the selected groups deleted.
     ''' </summary>
     Public Class MfpGroupSetting
@@ -47,7 +47,7 @@ Namespace GUI.MdiChild.AddressSetting
             lstGroup.Items.Clear()
             For i As Integer = 0 To GroupCollection.Count - 1
                 Dim objGroup As DataObjectV42.Device.Address.CGroupAbbr = GroupCollection(i)
-                If objGroup.EditFlag = CEnumDefine.EEditFlag.NotRegistered OrElse objGroup.EditFlag = CEnumDefine.EEditFlag.Deleted Then Continue For
+                If objGroup.EditFlag = CEnumDefine.EEditFlag.Deleted Then Continue For
                 Dim item As New ListViewItem(m_ParameterInfo.GetStatusMessage(objGroup.EditFlag)) With {.Tag = i}
                 item.SubItems.Add(objGroup.GroupAbbrNo)
                 item.SubItems.Add(objGroup.Name)
@@ -80,6 +80,7 @@ Namespace GUI.MdiChild.AddressSetting
                 objEdit.EditGroupAbbr = GroupCollection(intIndex).Copy()
                 If objEdit.ShowDialog() = DialogResult.OK Then
                     If objEdit.EditGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Registered Then objEdit.EditGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Modified
+                    If objEdit.EditGroupAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then objEdit.EditGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Appended
                     GroupCollection(intIndex) = objEdit.EditGroupAbbr
                     ReDispListView()
                     m_ParameterInfo.UpdateTree(m_DeviceInfo)

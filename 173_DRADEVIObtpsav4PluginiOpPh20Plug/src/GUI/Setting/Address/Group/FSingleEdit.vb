@@ -1,7 +1,32 @@
-' Plug-in 174 compiles this file too, with IT5PH33PLUGIN defined: its device data are V6.7's (MfpData).
-#If IT5PH33PLUGIN Then
+' The group editor of every plug-in that has a group page: 001 037 038 169 170 171 172 174 176 compile this file too,
+' each with its constant defined and its device data as MfpData.
+#If AMRPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV41
+Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Library
+#ElseIf MITALIOPLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Library
+#ElseIf GARTALIA Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV42
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
+#ElseIf GSMIOPPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV345
+Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
+#ElseIf PELMEDOR Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV62
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Library
+#ElseIf ICARUSPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
+Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
+#ElseIf IOPPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
+#ElseIf IT5PH33PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
+#ElseIf IT5PH42PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 #Else
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
@@ -26,8 +51,8 @@ Namespace GUI.Setting.Address.Group
         Friend rdoFax_Acs As New RadioButton With {.Name = "rdoFax_Acs", .Left = 260, .Top = 64, .AutoSize = True}
         Friend lstAbbr As New ListView With {.Name = "lstAbbr", .Dock = DockStyle.Fill, .View = View.Details, .CheckBoxes = True, .FullRowSelect = True}
         Friend pnlButtons_No As New Panel With {.Name = "pnlButtons_No", .Dock = DockStyle.Bottom, .Height = 40}
-        Friend WithEvents btnOK_Acs As New Button With {.Name = "btnOK_Acs", .Left = 372, .Top = 8, .Width = 88}
-        Friend btnCancel_Acs As New Button With {.Name = "btnCancel_Acs", .Left = 468, .Top = 8, .Width = 88, .DialogResult = DialogResult.Cancel}
+        Friend WithEvents btnOK As New Button With {.Name = "btnOK", .Left = 372, .Top = 8, .Width = 88}
+        Friend btnCancel As New Button With {.Name = "btnCancel", .Left = 468, .Top = 8, .Width = 88, .DialogResult = DialogResult.Cancel}
         Private myEditGroupAbbr As MfpData.Device.Address.CGroupAbbr
         Private myParameterInfo As CParameterInfo
         Private myDeviceInfo As MfpData.CDevice
@@ -43,15 +68,22 @@ Namespace GUI.Setting.Address.Group
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
             Me.ClientSize = New Drawing.Size(568, 400)
             pnlHeader.Controls.AddRange(New Control() {lblGroupAbbrNo, txtGroupAbbrNo, lblName_Acs, txtName, lblSendType, rdoScan_Acs, rdoFax_Acs})
-            pnlButtons_No.Controls.AddRange(New Control() {btnOK_Acs, btnCancel_Acs})
+            pnlButtons_No.Controls.AddRange(New Control() {btnOK, btnCancel})
             Me.Controls.AddRange(New Control() {lstAbbr, pnlHeader, pnlButtons_No})
             For Each strColumn As String In {"ListColumn_DialNo", "ListColumn_DialName", "ListColumn_SendMode", "ListColumn_Address"}
                 lstAbbr.Columns.Add(CResource.GetResource(strColumn, "", ""), If(strColumn = "ListColumn_DialNo", 80, 150))
             Next
-            Me.AcceptButton = btnOK_Acs
-            Me.CancelButton = btnCancel_Acs
+            Me.AcceptButton = btnOK
+            Me.CancelButton = btnCancel
             CFormUtility.SetControlStyle(Me, ToolTip1)
         End Sub
+#If IT5PH42PLUGIN Then
+
+        ''' <summary>Plug-in 176's group pages also say whether the group is the VLAN one; the group is edited alike.</summary>
+        Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As MfpData.CDevice, ByVal _IsVLAN As Boolean)
+            Me.New(_ParameterInfo, _DeviceInfo)
+        End Sub
+#End If
 
         Public Property EditGroupAbbr() As MfpData.Device.Address.CGroupAbbr
             Get
@@ -81,7 +113,7 @@ Namespace GUI.Setting.Address.Group
             MyBase.OnLoad(e)
         End Sub
 
-        Private Sub btnOK_Acs_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK_Acs.Click
+        Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
             myEditGroupAbbr.Name = txtName.Text
             myEditGroupAbbr.SendGroup = If(rdoFax_Acs.Checked, MfpData.Device.Address.CGroupAbbr.SEND_GROUP_FAX, MfpData.Device.Address.CGroupAbbr.SEND_GROUP_SCAN)
             myEditGroupAbbr.AbbrNoList.Clear()
