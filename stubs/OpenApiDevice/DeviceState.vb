@@ -35,6 +35,7 @@
 ' out the lock key that a request's LockKey must match. SetPackageData keeps the uploaded package;
 ' with StartFlag On and ReportInfo Enable On the kept packages are reported to the PC
 ' (DevRptSetPackageDataStatus and DevRptSetPackageDataResult each, then a Result with FileID 9999).
+' ChangeUserBoxOwner gives a kept box (by its BoxID) the owner it names.
 
 Imports System.Text.RegularExpressions
 
@@ -172,6 +173,8 @@ Public Class DeviceState
                     m_LockKey = Nothing
                 Case "AppReqSetPackageData"
                     SetPackageData(message, attachment, reply)
+                Case "AppReqChangeUserBoxOwner"
+                    Return ChangeBoxOwner(message)
                 Case Else
                     Dim m As Match = Regex.Match(name, "^AppReq(Get|Set|Create|Delete|Clear)(.+)$")
                     If Not m.Success Then
@@ -428,6 +431,23 @@ Public Class DeviceState
             Return Fault(NotFound, family & " " & TextOf(message, keyName) & " does not exist.")
         End If
         group.RemoveChild(existing)
+        Return New DeviceReply
+    End Function
+
+    ''' <summary>
+    ''' The box of NewBoxOwnerInf/AccessInf/BoxID (an entry of the family whose List is UserBoxInf)
+    ''' takes the new owner's user name as its owner (CreateInf/UserName, where a box list tells it).
+    ''' </summary>
+    Private Function ChangeBoxOwner(ByVal message As XmlElement) As DeviceReply
+        Dim boxId As String = TextOf(message, "NewBoxOwnerInf/AccessInf/BoxID")
+        Dim group As XmlElement = CType(ItemsOf("UserBoxInf", message).SelectSingleNode("*[@List='UserBoxInf']"), XmlElement)
+        Dim box As XmlNode = If(group Is Nothing, Nothing, FindEntry(group, "BoxID", boxId))
+        If box Is Nothing Then
+            Return Fault(NotFound, "Box " & boxId & " does not exist.")
+        End If
+        Dim created As XmlNode = If(box.SelectSingleNode("CreateInf"), box.AppendChild(m_Data.CreateElement("CreateInf")))
+        Dim owner As XmlNode = If(created.SelectSingleNode("UserName"), created.AppendChild(m_Data.CreateElement("UserName")))
+        owner.InnerText = TextOf(message, "NewBoxOwnerInf/OwnerInf/UserName")
         Return New DeviceReply
     End Function
 

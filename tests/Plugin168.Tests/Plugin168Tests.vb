@@ -162,6 +162,34 @@ Public Class Plugin168Tests
     End Sub
 
     <Fact>
+    Public Sub SuperRestoreWritesTheSavedFileBackAndIsNoLongerAskedFor()
+        ' A device with user authentication alone (no account tracks), as 169's super restore test has one.
+        Dim data As New Xml.XmlDocument
+        data.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device-v23.xml"))
+        data.SelectSingleNode("//Authentication/TrackMode/TrackType").InnerText = "None"
+        data.Save(Path.Combine(m_Folder, "device-users.xml"))
+        Dim device As New OpenApiDevice.DeviceServer(Path.Combine(m_Folder, "device-users.xml"))
+        device.Start(0)
+        m_Devices.Add(device)
+        Dim plugin As CGsLpPh30Plugin = NewPlugin(device)
+        ' The file saved before the device was changed, here with a user renamed.
+        Dim saved As DRADEVIO.bt.psa.v2.DataObjectV23.CDevice = Open(plugin).TargetDevice
+        saved.DeviceDataB02.Authentication.UserCollection.Cast(Of CUserInfo).Single(Function(u) u.AuthUserSetting.UserName = "bob").AuthUserSetting.UserName = "bob saved"
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(saved, plugin.TargetDeviceManagementInfo, Path.Combine(m_Folder, "superrestore.bin"), plugin.CryptoKey))
+
+        Dim restoring As CGsLpPh30Plugin = NewPlugin(device)
+        restoring.TargetDeviceManagementInfo.SuperRestoreInfo.Enable = True
+        restoring.TargetDeviceManagementInfo.SuperRestoreInfo.FileName = "superrestore.bin"
+        restoring.TargetDeviceManagementInfo.AdminInfo.Password = Password
+        Dim view As Form = Nothing
+        Answering(Sub() view = restoring.GetDeviceInfoForm())
+        m_Views.Add(Assert.IsType(Of FDeviceView)(view))
+        ' The management info the program keeps for the device asks for no other restore.
+        Assert.False(restoring.TargetDeviceManagementInfo.SuperRestoreInfo.Enable)
+        Assert.Contains("bob saved", Names(Find(Of ListView)(Open(NewPlugin(device)), "lstUser")))
+    End Sub
+
+    <Fact>
     Public Sub AWrongAdminPasswordIsRefused()
         Dim plugin As CGsLpPh30Plugin = NewPlugin(StartDevice())
         Dim result As Boolean = True

@@ -446,11 +446,10 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		public string Password;
 	}
 
-	/// <summary>as the data object's CTrackMode</summary>
+	/// <summary>as the data object's CTrackMode (whose IsWithUserAuthentication is read from TrackType)</summary>
 	public struct cTrackMode
 	{
 		public string TrackType;
-		public string IsWithUserAuthentication;
 	}
 
 	/// <summary>as the data object's CAuthUserSetting</summary>
@@ -483,12 +482,11 @@ namespace DRADEVIO.OpenApiSDKv3.Outer.Struct
 		public string Send;
 	}
 
-	/// <summary>as the data object's CUserBoxLimit</summary>
+	/// <summary>as the data object's CUserBoxLimit (whose LimitValue is read from Limit)</summary>
 	public struct cBoxNumberLimit
 	{
 		public string LimitOn;
 		public string Limit;
-		public string LimitValue;
 	}
 
 	/// <summary>as the data object's CPermanentFax</summary>

@@ -40,7 +40,10 @@ Namespace GUI.Main.SuperRestore
             Return m_Device IsNot Nothing
         End Function
 
-        ''' <summary>Restores the saved data to the device; False when it did not complete.</summary>
+        ''' <summary>
+        ''' Restores the saved data to the device; False when it did not complete. After a restore
+        ''' that completed the management info no longer asks for one.
+        ''' </summary>
         Public Function Execute() As Boolean
             Dim sequence As New SdkLibV23.ComSequence.CSuperRestoreSequence(m_LogFolderPath, "SuperRestore.log", m_DataFolderPath)
             sequence.Device = m_Device
@@ -48,6 +51,8 @@ Namespace GUI.Main.SuperRestore
             sequence.Execute()
             If sequence.ExecuteResult Then
                 Me.DeviceManagementInfo = sequence.DeviceManagementInfo
+                Me.DeviceManagementInfo.SuperRestoreInfo.Enable = False
+                Me.DeviceManagementInfo.SuperRestoreInfo.FileName = ""
             End If
             Return sequence.ExecuteResult
         End Function
