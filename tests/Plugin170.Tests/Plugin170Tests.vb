@@ -427,7 +427,7 @@ Public Class Plugin170Tests
     End Sub
 
     <Fact>
-    Public Sub ProgramKeyMadeInItsPageIsWrittenAndOnTheDeviceWhenOpenedAgain()
+    Public Sub ProgramKeyGivenAnEmailAddressInItsEditorIsWrittenAndOnTheDeviceWhenOpenedAgain()
         Dim view As FDeviceView = Open(NewPlugin())
         Dim page As Form = ShowFunction(view, CPelmeDorTypes.FunctionTreeNodeType.AddressProgramType, "MfpProgramKeySetting")
         Dim list As ListView = Find(Of ListView)(page, "lstProgramKey")
@@ -435,12 +435,24 @@ Public Class Plugin170Tests
         list.Items(0).Selected = True
         ' As the user's click on the row ends (the page sets its buttons then).
         GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+        ' A free key: its send mode first (e-mail), then its editor (176's), where the user names it
+        ' and types the address.
         Assert.Equal({"FSelectMode", "FSingleEdit"}, Answering(Sub() Find(Of Button)(page, "btnEdit_AcsD").PerformClick(),
-                                                              Sub(dialog) If dialog.Name = "FSingleEdit" Then Find(Of TextBox)(dialog, "txtName").Text = "Scan to sales"))
+                                                              Sub(dialog)
+                                                                  If dialog.Name = "FSelectMode" Then
+                                                                      Find(Of RadioButton)(dialog, "rdoEmail_Acs").Checked = True
+                                                                  Else
+                                                                      Find(Of GUI.UserComponent.PsaInputText)(dialog, "txtName").Text = "Scan to sales"
+                                                                      Find(Of GUI.UserComponent.PsaInputText)(Find(Of GUI.Setting.Address.UserControl.UCtlEmail)(dialog, "ctlEmail"), "txtAddress").Text = "sales@example.com"
+                                                                  End If
+                                                              End Sub))
         Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
 
         Dim reopened As FDeviceView = Open(NewPlugin())
-        Assert.Contains("Scan to sales", reopened.TargetDevice.DeviceData.Address.ProgramKeyCollection.Cast(Of CProgramKey).Select(Function(k) k.Name))
+        Dim key As CProgramKey = reopened.TargetDevice.DeviceData.Address.ProgramKeyCollection(0)
+        Assert.Equal("Scan to sales", key.Name)
+        Assert.Equal("Email", key.SendConfiguration.AddressInfo.SendMode)
+        Assert.Equal("sales@example.com", key.SendConfiguration.AddressInfo.EmailMode.ToInfo)
     End Sub
 
     <Fact>

@@ -20,6 +20,9 @@ Namespace Define
             End Get
         End Property
 
+        ''' <summary>The definitions of a program key's own items.</summary>
+        Public Shared ReadOnly Property DefAddress_ProgramKey() As New Objects.Address.CProgramKey
+
         ''' <summary>The kind of the last error.</summary>
         Public Shared Property ErrorStatus() As Constant.Fixed.ERR_STATUS
 

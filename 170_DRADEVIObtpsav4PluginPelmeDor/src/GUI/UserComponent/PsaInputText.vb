@@ -20,6 +20,12 @@ Namespace GUI.UserComponent
             [String]
             ieMultiLine
             TextBox
+            ' The program key's name (176's editor), 038's destination pages' texts, numbers and addresses, the I-fax address.
+            UnderLine
+            Text
+            [Char]
+            IPAddress
+            ctString
         End Enum
 
         Public Sub New()

@@ -11,6 +11,8 @@ Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
 #ElseIf ICARUSPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
+#ElseIf PELMEDOR Then
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Library
 #ElseIf DENEBRENNEVOPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
 #ElseIf AMRPH10PLUGIN Then

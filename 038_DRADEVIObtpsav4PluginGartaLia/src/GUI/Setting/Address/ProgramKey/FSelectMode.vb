@@ -1,10 +1,13 @@
-' Plug-ins 176, 171 and 035 compile this file too, with IT5PH42PLUGIN, ICARUSPH10PLUGIN or DENEBRENNEVOPH10PLUGIN defined: their names and device data are V6.1.3's, V6.5's and V7.1's (MfpData).
+' Plug-ins 176, 171, 170 and 035 compile this file too, with IT5PH42PLUGIN, ICARUSPH10PLUGIN, PELMEDOR or DENEBRENNEVOPH10PLUGIN defined: their names and device data are V6.1.3's, V6.5's, V6.2's and V7.1's (MfpData).
 #If IT5PH42PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
 #ElseIf ICARUSPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
+#ElseIf PELMEDOR Then
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV62
 #ElseIf DENEBRENNEVOPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71

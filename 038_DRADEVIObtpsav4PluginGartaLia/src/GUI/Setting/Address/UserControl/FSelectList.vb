@@ -16,6 +16,9 @@ Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
 #ElseIf ICARUSPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
+#ElseIf PELMEDOR Then
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV62
 #ElseIf DENEBRENNEVOPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71

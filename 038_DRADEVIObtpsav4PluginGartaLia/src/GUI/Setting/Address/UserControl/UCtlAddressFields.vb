@@ -16,6 +16,9 @@ Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Define.Objects.Defines.Parameter
 #ElseIf ICARUSPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.UserComponent
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Define.Objects.Defines.Parameter
+#ElseIf PELMEDOR Then
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.UserComponent
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Define.Objects.Defines.Parameter
 #ElseIf DENEBRENNEVOPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.UserComponent
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Define.Objects.Defines.Parameter

@@ -28,6 +28,11 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.UserComponent
 Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Define.Objects.Address.CAbbr
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
+#ElseIf PELMEDOR Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Define.Objects.Address.CAbbr
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV62
 #ElseIf DENEBRENNEVOPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.UserComponent

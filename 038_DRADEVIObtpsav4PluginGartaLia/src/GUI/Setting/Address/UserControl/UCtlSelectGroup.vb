@@ -7,6 +7,10 @@ Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
 Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
+#ElseIf PELMEDOR Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Library
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV62
 #ElseIf DENEBRENNEVOPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library

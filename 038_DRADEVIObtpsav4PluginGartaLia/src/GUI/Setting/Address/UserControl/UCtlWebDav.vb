@@ -22,6 +22,10 @@ Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Define.Objects.Address
 Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.UserComponent
 Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Define.Objects.Address.CAbbr
+#ElseIf PELMEDOR Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.UserComponent
+Imports DefAbbr = DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Define.Objects.Address.CAbbr
 #ElseIf DENEBRENNEVOPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.UserComponent

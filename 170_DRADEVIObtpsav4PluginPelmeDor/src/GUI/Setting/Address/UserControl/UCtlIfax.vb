@@ -161,5 +161,12 @@ Partial Public Class UCtlIfax
 
     End Sub
 
+    ''' <summary>Turns the capability groups (compression, paper, resolution) on or off.</summary>
+    Private Sub controlEnabled(ByVal blnEnabled As Boolean)
+        Me.grpCompression.Enabled = blnEnabled
+        Me.grpPaper.Enabled = blnEnabled
+        Me.grpResolution.Enabled = blnEnabled
+    End Sub
+
 End Class
 End Namespace

@@ -1,8 +1,17 @@
+' Plug-in 170 compiles this file too, with PELMEDOR defined: its names and device data are V6.2's.
+#If PELMEDOR Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV62
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Library
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address
 Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common
 Imports DRADEVIO.bt.psa.v4.DataObjectV65
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
+#End If
 
 Namespace GUI.Setting.Address.UserControl
 Partial Public Class UCtlSelectDial

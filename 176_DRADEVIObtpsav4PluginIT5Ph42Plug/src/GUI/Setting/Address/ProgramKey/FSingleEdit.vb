@@ -1,4 +1,4 @@
-' Plug-in 171 compiles this file too, with ICARUSPH10PLUGIN defined: its names and device data are V6.5's (MfpData).
+' Plug-ins 171 and 170 compile this file too, with ICARUSPH10PLUGIN or PELMEDOR defined: their names and device data are V6.5's and V6.2's (MfpData).
 #If ICARUSPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.Setting.Address.UserControl
@@ -12,6 +12,19 @@ Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Define.Validater
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.Setting.Address.ProgramKey.Detail
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Define.Objects.Defines.Parameter
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
+#ElseIf PELMEDOR Then
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Library
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.Setting.Address.UserControl
+Imports DRADEVIO.bt.psa.v4.DataObjectV62
+Imports DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Define.Objects
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.UserComponent
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Define.Validater
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.Setting.Address.ProgramKey.Detail
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Define.Objects.Defines.Parameter
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV62
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.GUI.Setting.Address.UserControl
@@ -650,7 +663,7 @@ Public Class FSingleEdit
 
         ' A call from the VLAN side reads the page settings from DeviceDataB02VLAN. Otherwise the
         ' same rule runs against DeviceDataB02.
-#If Not ICARUSPH10PLUGIN Then
+#If Not ICARUSPH10PLUGIN And Not PELMEDOR Then
         If myIsVLANCall Then
 
             If Not String.IsNullOrEmpty(myDeviceInfo.DeviceDataB02VLAN.Address.ProgramPageNameInf.ProgramKeyPerPage) AndAlso _
@@ -704,7 +717,7 @@ Public Class FSingleEdit
                     Return
                 End If
             End If
-#If Not ICARUSPH10PLUGIN Then
+#If Not ICARUSPH10PLUGIN And Not PELMEDOR Then
         End If
 #End If
     End Sub
@@ -723,7 +736,7 @@ Public Class FSingleEdit
         GUIToObject_Header(tEditProgramKey, txtName.Text, strSendGroup, strSendMode)
         GUIToObject_AddressInfo(tEditProgramKey)
         '初期値を更新
-#If ICARUSPH10PLUGIN Then
+#If ICARUSPH10PLUGIN Or PELMEDOR Then
         Utility.CProgramKey.SettingDefault(tInitProgramKey)
 #Else
         Utility.CProgramKey.SettingDefault(tInitProgramKey, myDeviceInfo.IsA4Device())
@@ -833,7 +846,7 @@ Public Class FSingleEdit
 
         ' Both the edit and the original key are reset, so a later comparison between them starts
         ' from the same defaults.
-#If ICARUSPH10PLUGIN Then
+#If ICARUSPH10PLUGIN Or PELMEDOR Then
         Utility.CProgramKey.SettingDefault(myEditProgramKey)
         Utility.CProgramKey.SettingDefault(myOriginalProgramKey)
 #Else
@@ -930,7 +943,7 @@ Public Class FSingleEdit
         Next
         '>>> 2018/03/22 ログイン時ショートカット設定→保存ボックス　【NYCZ02UI-156】
         ''Vlan時
-#If Not ICARUSPH10PLUGIN Then
+#If Not ICARUSPH10PLUGIN And Not PELMEDOR Then
         If myIsVLANCall = True Then
 
             For Each _Abbr As MfpData.Device.Address.CAbbr In myDeviceInfo.DeviceDataVLAN.Address.AbbrCollection
@@ -975,7 +988,7 @@ Public Class FSingleEdit
                 End If
             Next
             '<<< 2018/03/22 ログイン時ショートカット設定→保存ボックス　【NYCZ02UI-156】
-#If Not ICARUSPH10PLUGIN Then
+#If Not ICARUSPH10PLUGIN And Not PELMEDOR Then
         End If
 #End If
         ' At 300 or more the box control is told that no further auto-converting box may be
@@ -1018,7 +1031,7 @@ Public Class FSingleEdit
                 Case SendModeType.GroupAbbr
                     ctlGroup.ObjectToGUI(myEditProgramKey.SendConfiguration.AddressInfo, myParameterInfo, myDeviceInfo, myIsVLANCall)
                 Case SendModeType.Abbr
-#If ICARUSPH10PLUGIN Then
+#If ICARUSPH10PLUGIN Or PELMEDOR Then
                     ctlAbbr.ObjectToGUI(myEditProgramKey.SendConfiguration.AddressInfo, myParameterInfo, myDeviceInfo, _
                                         myEditProgramKey.WhatIsMySendGroup(), myEditProgramKey.WhatIsMyTargetModel())
 #Else

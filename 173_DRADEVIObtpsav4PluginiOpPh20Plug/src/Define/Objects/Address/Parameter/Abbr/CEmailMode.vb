@@ -1,4 +1,4 @@
-' Plug-ins 038, 169, 171, 172, 174, 176 and 037 compile this file too.
+' Plug-ins 038, 169, 170, 171, 172, 174, 176 and 037 compile this file too.
 #If GARTALIA Then
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Define.Objects.Defines.Parameter
 #End If
