@@ -176,7 +176,7 @@ Namespace GUI.Main
             Dim parent As TreeNode = Nothing
             For i As Integer = 0 To UBound(m_ParameterInfo.FunctionValueArray)
                 Dim nodeType As NodeType = m_ParameterInfo.FunctionValueArray(i)
-                Dim isRoot As Boolean = nodeType.ToString().EndsWith("RootType") OrElse nodeType.ToString().EndsWith("RootTypeVLAN")
+                Dim isRoot As Boolean = nodeType.ToString().EndsWith("RootType") OrElse nodeType.ToString().EndsWith("RootTypeVLAN") OrElse nodeType = NodeType.BoxInfo
                 If Not isRoot AndAlso Not HasView(nodeType) Then Continue For
                 ' The second network's nodes are there when the device uses it.
                 If nodeType.ToString().EndsWith("VLAN") AndAlso Not Me.TargetDevice.IsVLANEnable Then Continue For
@@ -203,14 +203,15 @@ Namespace GUI.Main
 
         ''' <summary>
         ''' The root a function's node stands under: its family's (address book, auth, device
-        ''' information) on its network (the VLAN roots end in VLAN), where the array lists the node
-        ''' after another family's root (the page names, ...); else the root before it.
+        ''' information, boxes: BoxInfo, as 038's BoxRootType) on its network (the VLAN roots end in
+        ''' VLAN), where the array lists the node after another family's root (the page names, the box
+        ''' list, ...); else the root before it.
         ''' </summary>
         Private Function FamilyRoot(ByVal nodeType As NodeType, ByVal parent As TreeNode) As TreeNode
             Dim name As String = nodeType.ToString()
-            For Each family As String In {"Address", "Auth", "DeviceInfo"}
+            For Each family As String In {"Address", "Auth", "DeviceInfo", "Box"}
                 If name.StartsWith(family.Replace("Info", "")) Then
-                    Dim rootName As String = family & "RootType" & If(name.EndsWith("VLAN"), "VLAN", "")
+                    Dim rootName As String = If(family = "Box", "BoxInfo", family & "RootType" & If(name.EndsWith("VLAN"), "VLAN", ""))
                     Dim index As Integer = Array.FindIndex(m_ParameterInfo.FunctionValueArray, Function(t) t.ToString() = rootName)
                     If index >= 0 AndAlso m_ParameterInfo.FunctionNodeArray(index) IsNot Nothing Then Return m_ParameterInfo.FunctionNodeArray(index)
                 End If

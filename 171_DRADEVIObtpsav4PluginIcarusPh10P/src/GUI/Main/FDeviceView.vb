@@ -183,7 +183,7 @@ Namespace GUI.Main
             Dim parent As TreeNode = Nothing
             For i As Integer = 0 To UBound(m_ParameterInfo.FunctionValueArray)
                 Dim nodeType As CIcarusPh10PluginTypes.FunctionTreeNodeType = m_ParameterInfo.FunctionValueArray(i)
-                Dim isRoot As Boolean = nodeType.ToString().EndsWith("RootType")
+                Dim isRoot As Boolean = nodeType.ToString().EndsWith("RootType") OrElse nodeType = CIcarusPh10PluginTypes.FunctionTreeNodeType.BoxInfo
                 If Not isRoot AndAlso Not HasView(nodeType) Then Continue For
                 Dim node As New TreeNode(m_ParameterInfo.FunctionStringArray(i)) With {.Tag = nodeType, .NodeFont = tvwFunction.Font}
                 m_ParameterInfo.FunctionNodeArray(i) = node
@@ -208,13 +208,13 @@ Namespace GUI.Main
 
         ''' <summary>
         ''' The root a function's node stands under: its family's (address book, auth, device
-        ''' information), where the array lists the node after another family's root (the auth
-        ''' servers); else the root before it.
+        ''' information, boxes: BoxInfo, as 038's BoxRootType), where the array lists the node after
+        ''' another family's root (the auth servers, the box list); else the root before it.
         ''' </summary>
         Private Function FamilyRoot(ByVal nodeType As CIcarusPh10PluginTypes.FunctionTreeNodeType, ByVal parent As TreeNode) As TreeNode
-            For Each family As String In {"Address", "Auth", "DeviceInfo"}
+            For Each family As String In {"Address", "Auth", "DeviceInfo", "Box"}
                 If nodeType.ToString().StartsWith(family.Replace("Info", "")) Then
-                    Dim index As Integer = Array.FindIndex(m_ParameterInfo.FunctionValueArray, Function(t) t.ToString() = family & "RootType")
+                    Dim index As Integer = Array.FindIndex(m_ParameterInfo.FunctionValueArray, Function(t) t.ToString() = If(family = "Box", "BoxInfo", family & "RootType"))
                     If index >= 0 AndAlso m_ParameterInfo.FunctionNodeArray(index) IsNot Nothing Then Return m_ParameterInfo.FunctionNodeArray(index)
                 End If
             Next

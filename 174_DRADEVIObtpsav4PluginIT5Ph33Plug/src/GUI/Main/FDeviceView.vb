@@ -189,13 +189,17 @@ Namespace GUI.Main
             Dim parent As TreeNode = Nothing
             For i As Integer = 0 To UBound(m_ParameterInfo.FunctionValueArray)
                 Dim nodeType As CIT5Ph33PluginTypes.FunctionTreeNodeType = m_ParameterInfo.FunctionValueArray(i)
-                Dim isRoot As Boolean = nodeType.ToString().EndsWith("RootType")
+                Dim isRoot As Boolean = nodeType.ToString().EndsWith("RootType") OrElse nodeType = CIT5Ph33PluginTypes.FunctionTreeNodeType.BoxInfo
                 If Not isRoot AndAlso Not HasView(nodeType) Then Continue For
                 Dim node As New TreeNode(m_ParameterInfo.FunctionStringArray(i)) With {.Tag = nodeType, .NodeFont = tvwFunction.Font}
                 m_ParameterInfo.FunctionNodeArray(i) = node
                 If isRoot Then
                     tvwFunction.Nodes.Add(node)
                     parent = node
+                ElseIf nodeType = CIT5Ph33PluginTypes.FunctionTreeNodeType.BoxList Then
+                    ' The box list stands under the boxes' root (BoxInfo, as 038's BoxRootType); the
+                    ' array lists it after the admin roots.
+                    m_ParameterInfo.FunctionNodeArray(CParameterInfo.TreeItem_BoxInfo).Nodes.Add(node)
                 ElseIf parent IsNot Nothing Then
                     parent.Nodes.Add(node)
                 End If
