@@ -35,7 +35,8 @@
 ' out the lock key that a request's LockKey must match. SetPackageData keeps the uploaded package;
 ' with StartFlag On and ReportInfo Enable On the kept packages are reported to the PC
 ' (DevRptSetPackageDataStatus and DevRptSetPackageDataResult each, then a Result with FileID 9999).
-' ChangeUserBoxOwner gives a kept box (by its BoxID) the owner it names.
+' ChangeUserBoxOwner gives a kept box (by its BoxID) the owner it names. A user of UserType Public sent
+' without its number (as the SdkLibs send the public user) changes the kept public user.
 
 Imports System.Text.RegularExpressions
 
@@ -313,6 +314,15 @@ Public Class DeviceState
                     Dim key As XmlNode = copy.SelectSingleNode("*[local-name()='" & keyName & "']")
                     If key Is Nothing Then key = copy.AppendChild(m_Data.CreateElement(keyName))
                     key.InnerText = (number + 1).ToString()
+                ElseIf TextOf(copy, keyName) = "" AndAlso TextOf(copy, "UserType") = "Public" Then
+                    ' The public user, which the SdkLibs send without its number: the device's one
+                    ' public user takes what is sent, under its own number.
+                    Dim kept As XmlNode = group.SelectNodes(group.GetAttribute("List")).Cast(Of XmlNode)().FirstOrDefault(Function(e) TextOf(e, "UserType") = "Public")
+                    If kept IsNot Nothing Then
+                        Dim key As XmlNode = copy.SelectSingleNode("*[local-name()='" & keyName & "']")
+                        If key Is Nothing Then key = copy.AppendChild(m_Data.CreateElement(keyName))
+                        key.InnerText = TextOf(kept, keyName)
+                    End If
                 End If
                 reply.Content.Add(MakeElement(keyName, TextOf(copy, keyName)))
                 Dim existing As XmlNode = FindEntry(group, keyName, TextOf(copy, keyName))

@@ -405,6 +405,11 @@ Public Class Plugin169Tests
         Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
         Dim reopened As FDeviceView = Open(NewPlugin())
         Assert.Equal({"alice", "bob"}.Concat(found), reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName).Where(Function(n) n <> ""))
+        ' The public user, which the write sends with no number, is still the device's one public user (AuthNo 3).
+        Dim req As New DRADEVIO.OpenAPISDK.BaseLayer.AppRequest.AppRequest("127.0.0.1:" & m_Device.Port, 0, False, "", "", New DRADEVIO.OpenAPISDK.BaseLayer.DataModels.ExVersion With {.Major = 3, .Minor = 4})
+        Dim authKey As String = Text.RegularExpressions.Regex.Match(req.Request("AppReqLogin", 0, 0, "<AppReqLogin><OperatorInfo><UserType>Admin</UserType><Password>" & Password & "</Password></OperatorInfo></AppReqLogin>"), "<AuthKey>(\w+)</AuthKey>").Groups(1).Value
+        Dim publicUsers As String = req.Request("AppReqGetUserAuthSetting", 0, 0, "<AppReqGetUserAuthSetting><OperatorInfo><AuthKey>" & authKey & "</AuthKey></OperatorInfo><UserListCondition><UserType>Public</UserType></UserListCondition></AppReqGetUserAuthSetting>")
+        Assert.Equal({"3"}, Text.RegularExpressions.Regex.Matches(publicUsers, "<AuthUserSetting[ >].*?</AuthUserSetting>").Cast(Of Text.RegularExpressions.Match).Select(Function(m) Text.RegularExpressions.Regex.Match(m.Value, "<AuthNo>(\d*)</AuthNo>").Groups(1).Value))
     End Sub
 
     <Fact>
