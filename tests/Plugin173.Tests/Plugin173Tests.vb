@@ -301,6 +301,34 @@ Public Class Plugin173Tests
     End Sub
 
     <Fact>
+    Public Sub UserGivenAnAddressATrackAndAPermissionOnThePageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim bob As CUserInfo = view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Single(Function(u) u.AuthUserSetting.UserName = "bob")
+        Dim copy As Boolean = bob.AuthUserSetting.FunctionLimit.IsEnableCopy
+        Dim userView As Form = ShowFunction(view, CiOpPh20PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Dim users As ListView = Find(Of ListView)(userView, "lstUser")
+        users.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "bob").Selected = True
+        ' The user gives bob a mail address and the track Office, and clicks Copy in the permitted functions.
+        Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(userView, "btnEdit_AcsD").PerformClick(),
+                                          Sub(dialog)
+                                              Find(Of GUI.Setting.Authentication.UserControl.UCtlInputText)(dialog, "uctlMailAddress").Controls("txtData").Text = "bob@example.com"
+                                              Find(Of ComboBox)(Find(Of GUI.Setting.Authentication.UserControl.UCtlListSelect)(dialog, "uctlTrack"), "cmbData").SelectedValue = "Office"
+                                              Dim functions As CheckedListBox = Find(Of CheckedListBox)(dialog, "clbList")
+                                              functions.SelectedIndex = 2
+                                              functions.SetItemChecked(2, Not copy)
+                                          End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        With reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Single(Function(u) u.AuthUserSetting.UserName = "bob").AuthUserSetting
+            Assert.Equal("bob@example.com", .Address)
+            Assert.Equal("Office", .TrackName)
+            Assert.Equal(Not copy, .FunctionLimit.IsEnableCopy)
+            Assert.Equal("bob-pass", .Password)
+        End With
+    End Sub
+
+    <Fact>
     Public Sub TitleEditedOnThePageIsWrittenAndReadBack()
         Dim view As FDeviceView = Open(NewPlugin())
         Dim titleView As Form = ShowFunction(view, CiOpPh20PluginTypes.FunctionTreeNodeType.AddressTitleType, "MfpTitleSetting")

@@ -299,13 +299,13 @@ Public Class Plugin174Tests
                                                    Sub(dialog)
                                                        If dialog.Name <> "FEdit" Then Return
                                                        Find(Of TextBox)(dialog, "txtUserName").Text = "carol"
-                                                       Find(Of TextBox)(dialog, "txtPassword").Text = "carol-pass"
+                                                       Find(Of GUI.Setting.Authentication.UserControl.UCtlInputText)(dialog, "uctlPassword").Controls("txtData").Text = "carol-pass"
                                                    End Sub))
         Dim list As ListView = Find(Of ListView)(userView, "lstUser")
         Assert.Contains("carol", Column(list, 1))
         list.Items(Column(list, 1).ToList().IndexOf("bob")).Selected = True
         Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(userView, "btnEdit_AcsD").PerformClick(),
-                                          Sub(dialog) Find(Of TextBox)(dialog, "txtPassword").Text = "bob-2026"))
+                                          Sub(dialog) Find(Of GUI.Setting.Authentication.UserControl.UCtlInputText)(dialog, "uctlPassword").Controls("txtData").Text = "bob-2026"))
         Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
 
         Dim reopened As FDeviceView = Open(NewPlugin())
@@ -399,7 +399,7 @@ Public Class Plugin174Tests
         Dim users As ListView = Find(Of ListView)(userView, "lstUser")
         users.Items(Column(users, 1).ToList().IndexOf("bob")).Selected = True
         Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(userView, "btnEdit_AcsD").PerformClick(),
-                                          Sub(dialog) Find(Of TextBox)(dialog, "txtPassword").Text = "bob-2026"))
+                                          Sub(dialog) Find(Of GUI.Setting.Authentication.UserControl.UCtlInputText)(dialog, "uctlPassword").Controls("txtData").Text = "bob-2026"))
         Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
 
         Dim reopened As FDeviceView = Open(NewPlugin())

@@ -102,6 +102,7 @@ Namespace GUI.MdiChild.AuthSetting
             Dim intIndex As Integer = CInt(lstUser.SelectedItems(0).Tag)
             Using objEdit As New Setting.Authentication.User.FEdit(m_ParameterInfo, m_DeviceInfo, True)
                 objEdit.ListIndex = intIndex
+                objEdit.TrackInfoCollection = m_DeviceInfo.DeviceData.Authentication.TrackCollection.Copy()
                 objEdit.EditUserInfo = UserCollection(intIndex).Copy()
                 If objEdit.ShowDialog() = DialogResult.OK Then
                     If objEdit.EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Registered Then objEdit.EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified

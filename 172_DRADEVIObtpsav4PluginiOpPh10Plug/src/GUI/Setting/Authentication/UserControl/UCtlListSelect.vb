@@ -1,7 +1,14 @@
+' Plug-in 173 compiles this file too, with IOPPH20PLUGIN defined: V3.4's tracks and its own edit states.
+#If IOPPH20PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting.Authentication.Parameter
+Imports DRADEVIO.bt.psa.v2.Library.Combo
+Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.Setting.Authentication.Parameter
 Imports DRADEVIO.bt.psa.v2.Library.Combo
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.Parameter
+#End If
 
 Namespace GUI.Setting.Authentication.UserControl
 ''' <summary>

@@ -1,7 +1,13 @@
-' Plug-in 174 compiles this file too, with IT5PH33PLUGIN defined: its device data are V6.7's (MfpData).
+' The user editor of the plug-ins that share it, each compiling it with its constant defined: its device data (MfpData) and library.
 #If IT5PH33PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
+#ElseIf IOPPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
+#ElseIf AMRPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV41
+Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Library
 #Else
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
@@ -9,21 +15,31 @@ Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 
 Namespace GUI.Setting.Authentication.User
     ''' <summary>
-    ''' The user editor: the user's name and password. For several users at once (single mode
-    ''' off) only the password is edited. OK keeps the edit in EditUserInfo.
+    ''' The user editor: the user's name, password, mail address, account track and permitted
+    ''' functions, through the parts' own controls. For several users at once (single mode off) the
+    ''' name is not edited, and a field the users differ in is edited once its Edit box is ticked:
+    ''' the controls leave in EditState what the page moves to each user. OK keeps the edit in
+    ''' EditUserInfo.
     ''' </summary>
     Public Class FEdit
         Inherits Form
 
         Friend ToolTip1 As New ToolTip
         Friend lblUserName As New Label With {.Name = "lblUserName", .Left = 12, .Top = 16, .AutoSize = True}
-        Friend txtUserName As New TextBox With {.Name = "txtUserName", .Left = 140, .Top = 12, .Width = 220}
-        Friend lblPassword As New Label With {.Name = "lblPassword", .Left = 12, .Top = 48, .AutoSize = True}
-        Friend txtPassword As New TextBox With {.Name = "txtPassword", .Left = 140, .Top = 44, .Width = 220, .UseSystemPasswordChar = True}
-        Friend WithEvents btnOK_Acs As New Button With {.Name = "btnOK_Acs", .Left = 180, .Top = 84, .Width = 88}
-        Friend btnCancel_Acs As New Button With {.Name = "btnCancel_Acs", .Left = 276, .Top = 84, .Width = 88, .DialogResult = DialogResult.Cancel}
+        Friend txtUserName As New TextBox With {.Name = "txtUserName", .Left = 128, .Top = 12, .Width = 364}
+        Friend uctlPassword As New UserControl.UCtlInputText With {.Name = "uctlPassword", .Left = 12, .Top = 44, .Width = 480, .PasswordChar = "*"c}
+        Friend uctlMailAddress As New UserControl.UCtlInputText With {.Name = "uctlMailAddress", .Left = 12, .Top = 72, .Width = 480}
+        Friend uctlTrack As New UserControl.UCtlListSelect With {.Name = "uctlTrack", .Left = 12, .Top = 100, .Width = 480}
+        Friend lblFunction As New Label With {.Name = "lblFunction", .Left = 12, .Top = 132, .AutoSize = True}
+        Friend uctlFunction As New UserControl.UCtlCheckList With {.Name = "uctlFunction", .Left = 128, .Top = 132, .Width = 364, .Height = 124}
+        Friend WithEvents btnOK_Acs As New Button With {.Name = "btnOK_Acs", .Left = 308, .Top = 268, .Width = 88}
+        Friend btnCancel_Acs As New Button With {.Name = "btnCancel_Acs", .Left = 404, .Top = 268, .Width = 88, .DialogResult = DialogResult.Cancel}
         Private myEditUserInfo As MfpData.Device.UserAuth.CUserInfo
         Private mySingle As Boolean
+        ' The fields' edit states: EditState's when several users are edited, else each field is the user's own.
+        Private myPassword, myMailAddress As New Parameter.CTextBox
+        Private myTrack As New Parameter.CComboBox
+        Private myColor, myBw, myCopy, myScan, myFax, myBox, myPrint As New Parameter.CCheckBox
 
         Public Property ListIndex() As Integer
         Public Property TrackInfoCollection() As MfpData.Device.UserAuth.CTrackInfoCollection
@@ -31,19 +47,44 @@ Namespace GUI.Setting.Authentication.User
         Public Property UserBoxCount() As Integer
 #If Not IT5PH33PLUGIN Then
         ' Plug-in 174 edits one user at a time (its part holds no CUserEditState).
+        Private myEditState As Parameter.CUserEditState
+
         Public Property EditState() As Parameter.CUserEditState
+            Get
+                Return myEditState
+            End Get
+            Set(ByVal value As Parameter.CUserEditState)
+                myEditState = value
+                myPassword = value.PasswordText
+                myMailAddress = value.MailAddressText
+                myTrack = value.TrackCombo
+                myColor = value.ColorEnabledCheck
+                myBw = value.BwEnabledCheck
+                myCopy = value.CopyEnabledCheck
+                myScan = value.ScanEnabledCheck
+                myFax = value.FaxEnabledCheck
+                myBox = value.BoxEnabledCheck
+                myPrint = value.PrintEnabledCheck
+            End Set
+        End Property
 #End If
 
         Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As MfpData.CDevice, ByVal _Single As Boolean)
             mySingle = _Single
             Me.Name = "FEdit"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
-            Me.ClientSize = New Drawing.Size(380, 124)
-            Me.Controls.AddRange(New Control() {lblUserName, txtUserName, lblPassword, txtPassword, btnOK_Acs, btnCancel_Acs})
+            Me.ClientSize = New Drawing.Size(504, 308)
+            Me.Controls.AddRange(New Control() {lblUserName, txtUserName, uctlPassword, uctlMailAddress, uctlTrack, lblFunction, uctlFunction, btnOK_Acs, btnCancel_Acs})
             Me.AcceptButton = btnOK_Acs
             Me.CancelButton = btnCancel_Acs
             txtUserName.Enabled = _Single
             CFormUtility.SetControlStyle(Me, ToolTip1)
+            For Each uctl As Control In New Control() {uctlPassword, uctlMailAddress, uctlTrack}
+                CFormUtility.SetControlStyle(uctl, ToolTip1)
+            Next
+            uctlPassword.LabelTitle = CResource.GetResource("GUI.Setting.Authentication.User.FEdit.lblPassword", "", "")
+            uctlMailAddress.LabelTitle = CResource.GetResource("GUI.Setting.Authentication.User.FEdit.lblMailAddress", "", "")
+            uctlTrack.LabelTitle = CResource.GetResource("GUI.Setting.Authentication.User.FEdit.lblTrack", "", "")
         End Sub
 
         Public Property EditUserInfo() As MfpData.Device.UserAuth.CUserInfo
@@ -52,20 +93,39 @@ Namespace GUI.Setting.Authentication.User
             End Get
             Set(ByVal value As MfpData.Device.UserAuth.CUserInfo)
                 myEditUserInfo = value
-                txtUserName.Text = value.AuthUserSetting.UserName
-                txtPassword.Text = value.AuthUserSetting.Password
+                With value.AuthUserSetting
+                    txtUserName.Text = .UserName
+                    uctlPassword.SetData(.Password, myPassword)
+                    uctlMailAddress.SetData(.Address, myMailAddress)
+                    uctlTrack.InitCombo(TrackInfoCollection)
+                    uctlTrack.SetData(.TrackName, myTrack)
+                    uctlFunction.BeginUpdate()
+                    uctlFunction.SetData(UserControl.UCtlCheckList.ITEM_ColorPrint, .ColorPrint.IsPrint, myColor)
+                    uctlFunction.SetData(UserControl.UCtlCheckList.ITEM_BwPrint, .BwPrint.IsPrint, myBw)
+                    uctlFunction.SetData(UserControl.UCtlCheckList.ITEM_Copy, .FunctionLimit.IsEnableCopy, myCopy)
+                    uctlFunction.SetData(UserControl.UCtlCheckList.ITEM_Scan, .FunctionLimit.IsEnableScan, myScan)
+                    uctlFunction.SetData(UserControl.UCtlCheckList.ITEM_FaxSend, .FunctionLimit.IsEnableFaxSend, myFax)
+                    uctlFunction.SetData(UserControl.UCtlCheckList.ITEM_Box, .FunctionLimit.IsEnableBox, myBox)
+                    uctlFunction.SetData(UserControl.UCtlCheckList.ITEM_Print, .FunctionLimit.IsEnablePrint, myPrint)
+                    uctlFunction.EndUpdate()
+                End With
             End Set
         End Property
 
         Private Sub btnOK_Acs_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK_Acs.Click
             With myEditUserInfo.AuthUserSetting
                 If mySingle Then .UserName = txtUserName.Text
-                .Password = txtPassword.Text
+                uctlPassword.GetData(.Password, myPassword)
+                uctlMailAddress.GetData(.Address, myMailAddress)
+                uctlTrack.GetData(.TrackName, myTrack)
+                uctlFunction.GetData(UserControl.UCtlCheckList.ITEM_ColorPrint, .ColorPrint.IsPrint, myColor)
+                uctlFunction.GetData(UserControl.UCtlCheckList.ITEM_BwPrint, .BwPrint.IsPrint, myBw)
+                uctlFunction.GetData(UserControl.UCtlCheckList.ITEM_Copy, .FunctionLimit.IsEnableCopy, myCopy)
+                uctlFunction.GetData(UserControl.UCtlCheckList.ITEM_Scan, .FunctionLimit.IsEnableScan, myScan)
+                uctlFunction.GetData(UserControl.UCtlCheckList.ITEM_FaxSend, .FunctionLimit.IsEnableFaxSend, myFax)
+                uctlFunction.GetData(UserControl.UCtlCheckList.ITEM_Box, .FunctionLimit.IsEnableBox, myBox)
+                uctlFunction.GetData(UserControl.UCtlCheckList.ITEM_Print, .FunctionLimit.IsEnablePrint, myPrint)
             End With
-#If Not IT5PH33PLUGIN Then
-            ' Editing several at once, the password typed here goes to each of them.
-            If Not mySingle AndAlso txtPassword.Modified Then EditState.PasswordText.CheckState = CheckState.Checked
-#End If
             Me.DialogResult = DialogResult.OK
         End Sub
 

@@ -1,5 +1,14 @@
+' The plug-ins compiling 173's user editor without a check list of their own compile this file too, with their constant defined.
+#If IOPPH20PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting.Authentication.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+#ElseIf IOPPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.Setting.Authentication.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.GUI.Setting.Authentication.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
+#End If
 
 Namespace GUI.Setting.Authentication.UserControl
 Public Class UCtlCheckList

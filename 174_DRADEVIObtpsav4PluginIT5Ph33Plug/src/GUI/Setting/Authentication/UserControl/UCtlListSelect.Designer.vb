@@ -1,5 +1,6 @@
 Imports System.ComponentModel
 Namespace GUI.Setting.Authentication.UserControl
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class UCtlListSelect
     Inherits System.Windows.Forms.UserControl
 
