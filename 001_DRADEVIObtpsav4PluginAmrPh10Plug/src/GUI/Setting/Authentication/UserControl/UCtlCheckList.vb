@@ -39,6 +39,26 @@ Namespace GUI.Setting.Authentication.UserControl
             If intIndex >= 0 Then blnEnable = clbList.GetItemChecked(intIndex)
         End Sub
 
+        ' The user editor's permitted functions (173's, in the form of 174's check list): an item several
+        ' users differ in (its edit state Indeterminate) shows grey, and stays each user's own while it is.
+        Public Const ITEM_ColorPrint As String = "ListColumn_ColorEnabled"
+        Public Const ITEM_BwPrint As String = "ListColumn_BwEnabled"
+        Public Const ITEM_Copy As String = "ListColumn_CopyEnabled"
+        Public Const ITEM_Scan As String = "ListColumn_ScanEnabled"
+        Public Const ITEM_FaxSend As String = "ListColumn_FaxEnabled"
+        Public Const ITEM_Box As String = "ListColumn_BoxEnabled"
+        Public Const ITEM_Print As String = "ListColumn_PrintEnabled"
+
+        Public Sub SetData(ByVal strItem As String, ByVal blnEnable As Boolean, ByVal objCheckBox As Parameter.CCheckBox)
+            SetData(strItem, blnEnable)
+            If objCheckBox.CheckState = CheckState.Indeterminate Then clbList.SetItemCheckState(myItems.Count - 1, CheckState.Indeterminate)
+        End Sub
+
+        Public Sub GetData(ByVal strItem As String, ByRef blnEnable As Boolean, ByRef objCheckBox As Parameter.CCheckBox)
+            objCheckBox.CheckState = clbList.GetItemCheckState(myItems.IndexOf(strItem))
+            blnEnable = objCheckBox.CheckState = CheckState.Checked
+        End Sub
+
         ' ItemCheck comes before the list takes the new state: the event is raised once it has.
         Private Sub clbList_ItemCheck(ByVal sender As Object, ByVal e As ItemCheckEventArgs) Handles clbList.ItemCheck
             If Not myUpdating Then Me.BeginInvoke(New Action(Sub() RaiseEvent DataChanged(Me, EventArgs.Empty)))
