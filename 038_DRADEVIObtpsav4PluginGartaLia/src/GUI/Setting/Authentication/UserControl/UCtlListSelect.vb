@@ -84,7 +84,7 @@ Public Class UCtlListSelect
 #Region "InitControl"
     Public Sub InitControl(ByRef objToolTip As ToolTip)
 
-        CCheckBox.InitControl(Me.chkEdit_Acs, objToolTip)
+        UserComponent.CCheckBox.InitControl(Me.chkEdit_Acs, objToolTip)
         UserComponent.CComboBox.InitControl(Nothing, Me.cmbData, Me.lblTitle_Acs, objToolTip)
 
     End Sub

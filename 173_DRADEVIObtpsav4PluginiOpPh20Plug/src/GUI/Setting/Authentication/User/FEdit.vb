@@ -8,6 +8,9 @@ Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
 #ElseIf AMRPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV41
 Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Library
+#ElseIf GARTALIA Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV42
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
 #Else
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
