@@ -27,6 +27,9 @@ Namespace GUI.UserComponent
         ''' <summary>The hint the forms designer gives the input.</summary>
         Public Property SupplementText() As String = ""
 
+        ''' <summary>The note UCtlInputText (LabelSupplement) reads and sets; a text box shows no label of its own.</summary>
+        Friend lblSupplement As New Label
+
         ''' <summary>Whether the text is shown only.</summary>
         Public Property TextReadOnly() As Boolean
             Get

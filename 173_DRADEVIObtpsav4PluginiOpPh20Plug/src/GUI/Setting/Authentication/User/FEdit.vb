@@ -11,6 +11,9 @@ Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Library
 #ElseIf GARTALIA Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV42
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
+#ElseIf MITALIOPLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Library
 #Else
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
