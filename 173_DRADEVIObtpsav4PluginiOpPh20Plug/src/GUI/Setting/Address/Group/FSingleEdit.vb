@@ -53,6 +53,12 @@ Namespace GUI.Setting.Address.Group
         Friend pnlButtons_No As New Panel With {.Name = "pnlButtons_No", .Dock = DockStyle.Bottom, .Height = 40}
         Friend WithEvents btnOK As New Button With {.Name = "btnOK", .Left = 372, .Top = 8, .Width = 88}
         Friend btnCancel As New Button With {.Name = "btnCancel", .Left = 468, .Top = 8, .Width = 88, .DialogResult = DialogResult.Cancel}
+#If PELMEDOR OrElse ICARUSPH10PLUGIN OrElse IT5PH42PLUGIN Then
+        ' The group pages of 170, 171 and 176 list the group's search key and whether it is frequent too.
+        Friend lblSearchKey_Acs As New Label With {.Name = "lblSearchKey_Acs", .Left = 12, .Top = 96, .AutoSize = True}
+        Friend txtSearchKey As New TextBox With {.Name = "txtSearchKey", .Left = 140, .Top = 92, .Width = 120}
+        Friend chkWellUse_Acs As New CheckBox With {.Name = "chkWellUse_Acs", .Left = 280, .Top = 92, .AutoSize = True}
+#End If
         Private myEditGroupAbbr As MfpData.Device.Address.CGroupAbbr
         Private myParameterInfo As CParameterInfo
         Private myDeviceInfo As MfpData.CDevice
@@ -69,6 +75,10 @@ Namespace GUI.Setting.Address.Group
             Me.ClientSize = New Drawing.Size(568, 400)
             pnlHeader.Controls.AddRange(New Control() {lblGroupAbbrNo, txtGroupAbbrNo, lblName_Acs, txtName, lblSendType, rdoScan_Acs, rdoFax_Acs})
             pnlButtons_No.Controls.AddRange(New Control() {btnOK, btnCancel})
+#If PELMEDOR OrElse ICARUSPH10PLUGIN OrElse IT5PH42PLUGIN Then
+            pnlHeader.Height = 124
+            pnlHeader.Controls.AddRange(New Control() {lblSearchKey_Acs, txtSearchKey, chkWellUse_Acs})
+#End If
             Me.Controls.AddRange(New Control() {lstAbbr, pnlHeader, pnlButtons_No})
             For Each strColumn As String In {"ListColumn_DialNo", "ListColumn_DialName", "ListColumn_SendMode", "ListColumn_Address"}
                 lstAbbr.Columns.Add(CResource.GetResource(strColumn, "", ""), If(strColumn = "ListColumn_DialNo", 80, 150))
@@ -95,6 +105,10 @@ Namespace GUI.Setting.Address.Group
                 txtName.Text = value.Name
                 rdoFax_Acs.Checked = value.SendGroup = MfpData.Device.Address.CGroupAbbr.SEND_GROUP_FAX
                 rdoScan_Acs.Checked = Not rdoFax_Acs.Checked
+#If PELMEDOR OrElse ICARUSPH10PLUGIN OrElse IT5PH42PLUGIN Then
+                txtSearchKey.Text = value.SearchKey
+                chkWellUse_Acs.Checked = value.IsWellUse
+#End If
             End Set
         End Property
 
@@ -116,6 +130,10 @@ Namespace GUI.Setting.Address.Group
         Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
             myEditGroupAbbr.Name = txtName.Text
             myEditGroupAbbr.SendGroup = If(rdoFax_Acs.Checked, MfpData.Device.Address.CGroupAbbr.SEND_GROUP_FAX, MfpData.Device.Address.CGroupAbbr.SEND_GROUP_SCAN)
+#If PELMEDOR OrElse ICARUSPH10PLUGIN OrElse IT5PH42PLUGIN Then
+            myEditGroupAbbr.SearchKey = txtSearchKey.Text
+            myEditGroupAbbr.IsWellUse = chkWellUse_Acs.Checked
+#End If
             myEditGroupAbbr.AbbrNoList.Clear()
             For Each item As ListViewItem In lstAbbr.CheckedItems
                 myEditGroupAbbr.AbbrNoList.Add(CStr(item.Tag))
