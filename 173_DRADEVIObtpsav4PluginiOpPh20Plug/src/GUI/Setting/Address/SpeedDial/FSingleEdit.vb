@@ -1,11 +1,34 @@
-' Plug-in 174 compiles this file too, with IT5PH33PLUGIN defined: its device data are V6.7's (MfpData).
-' Plug-in 035 compiles it with DENEBRENNEVOPH10PLUGIN defined: V7.1's data, and the original entry beside the edit.
+' The speed-dial editor of the v4 plug-ins, compiled by each with its constant; MfpData is its device data:
+' 173 (IOPPH20PLUGIN, V3.4), 174 (IT5PH33PLUGIN, V6.7), 035 (DENEBRENNEVOPH10PLUGIN, V7.1), 001 (AMRPH10PLUGIN, V4.1),
+' 037 (MITALIOPLUGIN, V4.0.1), 038 (GARTALIA, V4.2), 169 (GSMIOPPH10PLUGIN, V3.4.5), 176 (IT5PH42PLUGIN, V6.1.3),
+' 171 (ICARUSPH10PLUGIN, V6.5), 172 (IOPPH10PLUGIN, V4.0).
 #If DENEBRENNEVOPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
 #ElseIf IT5PH33PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
+#ElseIf AMRPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV41
+Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Library
+#ElseIf MITALIOPLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Library
+#ElseIf GARTALIA Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV42
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
+#ElseIf GSMIOPPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV345
+Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
+#ElseIf IT5PH42PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+#ElseIf ICARUSPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
+Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
+#ElseIf IOPPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
 #Else
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
@@ -90,10 +113,10 @@ Namespace GUI.Setting.Address.SpeedDial
                 Select Case myEditAbbr.WhatIsMySendMode
                     Case MfpData.Device.Common.CEnumDefine.SendModeType.Email
                         ctlEmail = New UserControl.UCtlEmail
-#If IT5PH33PLUGIN Or DENEBRENNEVOPH10PLUGIN Then
-                        ctlEmail.InitControl(objDefine.EmailMode, lblNecessary, ToolTip1, myParameterInfo.MessageBoxTitle, myDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.Hdd.IsInstalled)
-#Else
+#If IOPPH20PLUGIN Or AMRPH10PLUGIN Or MITALIOPLUGIN Or GARTALIA Or IOPPH10PLUGIN Then
                         ctlEmail.InitControl(objDefine.EmailMode, lblNecessary, ToolTip1, myParameterInfo.MessageBoxTitle)
+#Else
+                        ctlEmail.InitControl(objDefine.EmailMode, lblNecessary, ToolTip1, myParameterInfo.MessageBoxTitle, myDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.Hdd.IsInstalled)
 #End If
                         Dim objOldSmime = If(OriginalAbbr Is Nothing, .SmimeSetting, OriginalAbbr.SendConfiguration.AddressInfo.SmimeSetting)
                         ctlEmail.ObjectToGUI(.EmailMode, False, False, .SmimeSetting, myEditAbbr.AbbrNo, objOldSmime, Now.ToString())
