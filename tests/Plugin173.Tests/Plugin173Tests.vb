@@ -329,6 +329,36 @@ Public Class Plugin173Tests
     End Sub
 
     <Fact>
+    Public Sub TrackRenamedAndGivenALimitAndAPermissionOnThePageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim office As CTrackInfo = view.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Single(Function(t) t.TrackSetting.TrackName = "Office")
+        Dim color As Boolean = office.TrackSetting.ColorPrint.IsPrint
+        Dim trackView As Form = ShowFunction(view, CiOpPh20PluginTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
+        Find(Of ListView)(trackView, "lstTrack").Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "Office").Selected = True
+        ' The user renames Office, sets its total output limit to 500 and clicks Color Print in the permitted functions.
+        Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(trackView, "btnEdit_AcsD").PerformClick(),
+                                          Sub(dialog)
+                                              Find(Of TextBox)(dialog, "txtTrackName").Text = "Head Office"
+                                              Dim total As Control = Find(Of GUI.Setting.Authentication.UserControl.UCtlLimitSettingAll)(dialog, "uctlLimit").Controls("ctlTotal")
+                                              Find(Of CheckBox)(total, "chkSetting_Acs").Checked = True
+                                              total.Controls.OfType(Of TextBox).Single().Text = "500"
+                                              Dim functions As CheckedListBox = Find(Of CheckedListBox)(dialog, "clbList")
+                                              functions.SelectedIndex = 0
+                                              functions.SetItemChecked(0, Not color)
+                                          End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        With reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Single(Function(t) t.TrackSetting.TrackID = office.TrackSetting.TrackID).TrackSetting
+            Assert.Equal("Head Office", .TrackName)
+            Assert.True(.TotalPrint.IsLimitOn)
+            Assert.Equal("500", .TotalPrint.Limit)
+            Assert.Equal(Not color, .ColorPrint.IsPrint)
+            Assert.Equal(office.TrackSetting.TrackPassword, .TrackPassword)
+        End With
+    End Sub
+
+    <Fact>
     Public Sub TitleEditedOnThePageIsWrittenAndReadBack()
         Dim view As FDeviceView = Open(NewPlugin())
         Dim titleView As Form = ShowFunction(view, CiOpPh20PluginTypes.FunctionTreeNodeType.AddressTitleType, "MfpTitleSetting")

@@ -15,9 +15,9 @@ Partial Class UCtlLimitSettingAll
     'Windows フォーム デザイナで必要です。
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents ctlTotal As DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.GUI.Setting.Authentication.UserControl.UCtlLimitSetting
-    Friend WithEvents ctlColor As DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.GUI.Setting.Authentication.UserControl.UCtlLimitSetting
-    Friend WithEvents ctlBw As DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.GUI.Setting.Authentication.UserControl.UCtlLimitSetting
+    Friend WithEvents ctlTotal As UCtlLimitSetting
+    Friend WithEvents ctlColor As UCtlLimitSetting
+    Friend WithEvents ctlBw As UCtlLimitSetting
     Friend WithEvents lblCounterValue As System.Windows.Forms.Label
     Friend WithEvents lblMaxValue As System.Windows.Forms.Label
     Friend WithEvents lblCurrentMaxValue As System.Windows.Forms.Label
@@ -29,9 +29,9 @@ Partial Class UCtlLimitSettingAll
     'コード エディタを使って変更しないでください。
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.ctlTotal = New DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.GUI.Setting.Authentication.UserControl.UCtlLimitSetting
-        Me.ctlColor = New DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.GUI.Setting.Authentication.UserControl.UCtlLimitSetting
-        Me.ctlBw = New DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.GUI.Setting.Authentication.UserControl.UCtlLimitSetting
+        Me.ctlTotal = New UCtlLimitSetting
+        Me.ctlColor = New UCtlLimitSetting
+        Me.ctlBw = New UCtlLimitSetting
         Me.lblCounterValue = New System.Windows.Forms.Label
         Me.lblMaxValue = New System.Windows.Forms.Label
         Me.lblCurrentMaxValue = New System.Windows.Forms.Label

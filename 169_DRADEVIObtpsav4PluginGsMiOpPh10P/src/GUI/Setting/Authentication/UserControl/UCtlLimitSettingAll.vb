@@ -1,5 +1,11 @@
+' Plug-in 173 compiles this file too (its track editor), with IOPPH20PLUGIN defined: its data are V3.4's.
+#If IOPPH20PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting.Authentication.Parameter
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device.UserAuth.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.GUI.Setting.Authentication.Parameter
+#End If
 
 Namespace GUI.Setting.Authentication.UserControl
     Partial Public Class UCtlLimitSettingAll
@@ -84,7 +90,7 @@ Namespace GUI.Setting.Authentication.UserControl
             ' トータルの設定
             ctlTotal.SetData(objTrackSetting.TotalPrint.IsLimitOn, _
                                 objTrackSetting.TotalPrint.Limit, _
-                                objTrackCounter.TotalCounter, _
+                                objTrackCounter.TotalCounter(False), _
                                 objLimitSetting.TotalLimit, _
                                 objTrackSettingOriginal.TotalPrint.IsLimitOn, _
                                 objTrackSettingOriginal.TotalPrint.Limit, _
@@ -92,7 +98,7 @@ Namespace GUI.Setting.Authentication.UserControl
             ' カラーの設定
             ctlColor.SetData(objTrackSetting.ColorPrint.IsLimitOn, _
                                 objTrackSetting.ColorPrint.Limit, _
-                                objTrackCounter.ColorCounter, _
+                                objTrackCounter.ColorCounter(New CUserAndTrack), _
                                 objLimitSetting.ColorLimit, _
                                 objTrackSettingOriginal.ColorPrint.IsLimitOn, _
                                 objTrackSettingOriginal.ColorPrint.Limit, _
@@ -100,7 +106,7 @@ Namespace GUI.Setting.Authentication.UserControl
             ' ブラックの設定
             ctlBw.SetData(objTrackSetting.BwPrint.IsLimitOn, _
                             objTrackSetting.BwPrint.Limit, _
-                            objTrackCounter.BwCounter, _
+                            objTrackCounter.BwCounter(New CUserAndTrack), _
                             objLimitSetting.BwLimit, _
                             objTrackSettingOriginal.BwPrint.IsLimitOn, _
                             objTrackSettingOriginal.BwPrint.Limit, _
@@ -353,7 +359,7 @@ Namespace GUI.Setting.Authentication.UserControl
         ''' フラッシュテーブルのコントロールを初期設定します
         ''' </summary>
         ''' <param name="objDefine">定義ファイル</param>
-        Public Sub InitControl(ByVal objDefine As DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Define.Objects.Auth.CTrackSetting, ByRef objToolTip As System.Windows.Forms.ToolTip)
+        Public Sub InitControl(ByVal objDefine As Define.Objects.Auth.CTrackSetting, ByRef objToolTip As System.Windows.Forms.ToolTip)
             ' All three sub-controls share the one tooltip object, and each gets its own limit
             ' definition from objDefine.
             Me.ctlTotal.InitControl(objDefine.TotalPrint.Limit, objToolTip)
@@ -370,7 +376,7 @@ Namespace GUI.Setting.Authentication.UserControl
         ''' マルチテーブルのコントロールを初期設定します
         ''' </summary>
         ''' <param name="objDefine">定義ファイル</param>
-        Public Sub InitControl(ByVal objDefine As DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Define.Objects.Auth.CAuthUserSetting, ByRef objToolTip As System.Windows.Forms.ToolTip)
+        Public Sub InitControl(ByVal objDefine As Define.Objects.Auth.CAuthUserSetting, ByRef objToolTip As System.Windows.Forms.ToolTip)
             ' All three sub-controls share the one tooltip object, and each gets its own limit
             ' definition from objDefine.
             Me.ctlTotal.InitControl(objDefine.TotalPrint.Limit, objToolTip)

@@ -20,13 +20,13 @@ Partial Class UCtlLimitSettingNum
     'コード エディタを使って変更しないでください。
     Friend WithEvents chkEdit_Acs As System.Windows.Forms.CheckBox
     Friend WithEvents lblMaxValue As System.Windows.Forms.Label
-    Friend WithEvents ctlBox As DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.GUI.Setting.Authentication.UserControl.UCtlLimitSetting
+    Friend WithEvents ctlBox As UCtlLimitSetting
     Friend WithEvents lblCurrentValue As System.Windows.Forms.Label
 
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.chkEdit_Acs = New System.Windows.Forms.CheckBox
         Me.lblMaxValue = New System.Windows.Forms.Label
-        Me.ctlBox = New DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.GUI.Setting.Authentication.UserControl.UCtlLimitSetting
+        Me.ctlBox = New UCtlLimitSetting
         Me.lblCurrentValue = New System.Windows.Forms.Label
         Me.SuspendLayout()
         '

@@ -1,6 +1,11 @@
+' Plug-in 173 compiles this file too (its track editor), with IOPPH20PLUGIN defined: its data are V3.4's.
+#If IOPPH20PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.Parameter
+#Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV345
 Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device
 Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device.UserAuth.Parameter
+#End If
 Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Define
 Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.GUI.Setting.Authentication
 Imports DRADEVIO.bt.psa.v2.Library.Resource
@@ -153,11 +158,11 @@ Public Class UCtlLimitSettingNum
 
     End Sub
 
-    Public Sub InitControl(ByVal objDefine As DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Define.Objects.Auth.CTrackSetting, _
+    Public Sub InitControl(ByVal objDefine As Define.Objects.Auth.CTrackSetting, _
             ByVal intBoxCount As Integer, _
             ByRef objToolTip As ToolTip)
 
-        Dim objTemp As DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Define.Objects.Defines.Parameter.CDefineItem = objDefine.BoxNumberLimit.Limit.Copy
+        Dim objTemp As Define.Objects.Defines.Parameter.CDefineItem = objDefine.BoxNumberLimit.Limit.Copy
 
         ' The minimum is raised to the current box count so the limit can't be set below boxes
         ' already held. MinLength is its digit count; for example, 42 boxes gives Min "42" and
@@ -175,11 +180,11 @@ Public Class UCtlLimitSettingNum
 
     End Sub
 
-    Public Sub InitControl(ByVal objDefine As DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Define.Objects.Auth.CAuthUserSetting, _
+    Public Sub InitControl(ByVal objDefine As Define.Objects.Auth.CAuthUserSetting, _
                 ByVal intBoxCount As Integer, _
                 ByRef objToolTip As ToolTip)
 
-        Dim objTemp As DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Define.Objects.Defines.Parameter.CDefineItem = objDefine.BoxNumberLimit.Limit.Copy
+        Dim objTemp As Define.Objects.Defines.Parameter.CDefineItem = objDefine.BoxNumberLimit.Limit.Copy
 
         objTemp.Min = intBoxCount.ToString()
         objTemp.MinLength = Len(intBoxCount.ToString()).ToString()
