@@ -5,6 +5,9 @@ Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 #ElseIf IOPPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.Setting.Authentication.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
+#ElseIf GSMIOPPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.GUI.Setting.Authentication.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
 #ElseIf MITALIOPLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.GUI.Setting.Authentication.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Library
