@@ -1,7 +1,10 @@
-' Plug-in 173 compiles this file too (its track editor), with IOPPH20PLUGIN defined: its data are V3.4's.
+' Plug-ins 173 and 172 compile this file too (their track editor), with IOPPH20PLUGIN or IOPPH10PLUGIN defined: their data are V3.4's and V4.0's.
 #If IOPPH20PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting.Authentication.Parameter
+#ElseIf IOPPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.Setting.Authentication.Parameter
 #Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device.UserAuth.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.GUI.Setting.Authentication.Parameter

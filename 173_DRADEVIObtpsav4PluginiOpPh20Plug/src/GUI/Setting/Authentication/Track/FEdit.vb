@@ -1,7 +1,10 @@
-' Plug-ins 174 and 169 compile this file too, with IT5PH33PLUGIN and GSMIOPPH10PLUGIN defined: their device data are V6.7's and V3.4.5's (MfpData).
+' Plug-ins 174, 172 and 169 compile this file too, each with its constant defined: their device data are V6.7's, V4.0's and V3.4.5's (MfpData).
 #If IT5PH33PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
+#ElseIf IOPPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
 #ElseIf GSMIOPPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV345
 Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
