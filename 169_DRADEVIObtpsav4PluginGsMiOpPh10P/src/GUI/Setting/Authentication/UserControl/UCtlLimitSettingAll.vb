@@ -1,10 +1,13 @@
-' Plug-ins 173 and 172 compile this file too (their track editor), with IOPPH20PLUGIN or IOPPH10PLUGIN defined: their data are V3.4's and V4.0's.
+' Plug-ins 173, 172 and 037 compile this file too (their track editor), with IOPPH20PLUGIN, IOPPH10PLUGIN or MITALIOPLUGIN defined: their data are V3.4's, V4.0's and V4.0.1's.
 #If IOPPH20PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting.Authentication.Parameter
 #ElseIf IOPPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.Setting.Authentication.Parameter
+#ElseIf MITALIOPLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.UserAuth.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.GUI.Setting.Authentication.Parameter
 #Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device.UserAuth.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.GUI.Setting.Authentication.Parameter
@@ -146,6 +149,8 @@ Namespace GUI.Setting.Authentication.UserControl
             SetEnabled()
         End Sub
 
+#If Not MITALIOPLUGIN Then
+        ' V4.0.1's user counters take the colour management; 037's user editor shows no limits.
         ''' <summary>
         ''' マルチテーブルのデータを設定
         ''' </summary>
@@ -209,6 +214,7 @@ Namespace GUI.Setting.Authentication.UserControl
             ' loading.
             SetEnabled()
         End Sub
+#End If
 #End Region
 
 #Region "データの取得"

@@ -1,10 +1,13 @@
-' Plug-ins 174, 172 and 169 compile this file too, each with its constant defined: their device data are V6.7's, V4.0's and V3.4.5's (MfpData).
+' Plug-ins 174, 172, 037 and 169 compile this file too, each with its constant defined: their device data are V6.7's, V4.0's, V4.0.1's and V3.4.5's (MfpData).
 #If IT5PH33PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
 #ElseIf IOPPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
+#ElseIf MITALIOPLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV401
+Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Library
 #ElseIf GSMIOPPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV345
 Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
