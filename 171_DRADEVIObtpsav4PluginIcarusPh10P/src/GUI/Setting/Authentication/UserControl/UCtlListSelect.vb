@@ -75,7 +75,7 @@ Public Class UCtlListSelect
 
     ''' <param name="objToolTip">ToolTip</param>
     Public Sub InitControl(ByRef objToolTip As ToolTip)
-        CCheckBox.InitControl(chkEdit_Acs, objToolTip)
+        UserComponent.CCheckBox.InitControl(chkEdit_Acs, objToolTip)
         DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.UserComponent.CComboBox.InitControl(Nothing, cmbData, lblTitle_Acs, objToolTip)
     End Sub
 

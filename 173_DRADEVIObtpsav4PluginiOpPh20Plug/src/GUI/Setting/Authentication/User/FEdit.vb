@@ -14,6 +14,9 @@ Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
 #ElseIf MITALIOPLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV401
 Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Library
+#ElseIf ICARUSPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
+Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
 #Else
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
