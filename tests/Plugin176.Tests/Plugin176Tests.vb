@@ -298,6 +298,32 @@ Public Class Plugin176Tests
     End Sub
 
     <Fact>
+    Public Sub TrackGivenItsInformationAPermissionAndALimitInItsEditorIsWrittenAndReadBack()
+        WithTracks()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim trackView As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
+        Find(Of ListView)(trackView, "lstTrack").Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "Office").Selected = True
+        ' The user gives Office its information, copying in black and white only and a total output limit of 500.
+        Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(trackView, "btnEdit_AcsD").PerformClick(),
+                                          Sub(dialog)
+                                              Find(Of GUI.Setting.Authentication.UserControl.UCtlInputText)(dialog, "uctlTrackInfo").Controls("txtData").Text = "Second floor"
+                                              Find(Of ComboBox)(Find(Of GUI.Setting.Authentication.UserControl.UCtlListSelect)(dialog, "uctlCopy"), "cmbData").SelectedValue = "BlackOnly"
+                                              Dim total As Control = Find(Of GUI.Setting.Authentication.UserControl.UCtlLimitSettingAll)(dialog, "uctlLimit").Controls("ctlTotal")
+                                              Find(Of CheckBox)(total, "chkSetting_Acs").Checked = True
+                                              total.Controls.OfType(Of TextBox).Single().Text = "500"
+                                          End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        With reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Single(Function(t) t.TrackSetting.TrackName = "Office").TrackSetting
+            Assert.Equal("Second floor", .TrackInfo)
+            Assert.Equal("BlackOnly", .FunctionLimit.EnableCopy2)
+            Assert.True(.TotalPrint.IsLimitOn)
+            Assert.Equal("500", .TotalPrint.Limit)
+        End With
+    End Sub
+
+    <Fact>
     Public Sub UserEditedInItsEditorFromTheUsersPageIsWrittenAndReadBack()
         Dim view As FDeviceView = Open(NewPlugin())
         Dim userView As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")

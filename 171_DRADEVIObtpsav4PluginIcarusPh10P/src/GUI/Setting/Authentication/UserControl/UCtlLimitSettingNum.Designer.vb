@@ -11,7 +11,7 @@ Partial Class UCtlLimitSettingNum
     End Sub
     Friend WithEvents chkEdit_Acs As System.Windows.Forms.CheckBox
     Friend WithEvents lblMaxValue As System.Windows.Forms.Label
-    Friend WithEvents ctlBox As DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.Setting.Authentication.UserControl.UCtlLimitSetting
+    Friend WithEvents ctlBox As UCtlLimitSetting
     Friend WithEvents lblCurrentValue As System.Windows.Forms.Label
 
     'Required by the Windows Form Designer

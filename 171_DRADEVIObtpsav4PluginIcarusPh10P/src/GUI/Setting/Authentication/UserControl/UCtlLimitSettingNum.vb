@@ -1,9 +1,18 @@
+' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined: V6.1.3's tracks and its own edit states.
 Imports DRADEVIO.bt.psa.v2.Library.Combo
+#If IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.GUI.UserComponent
+Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth
+Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Define.Objects.Defines.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.GUI.Setting.Authentication.Parameter
+#Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.UserComponent
 Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth
 Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Define.Objects.Defines.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.Setting.Authentication.Parameter
+#End If
 Namespace GUI.Setting.Authentication.UserControl
 ''' <summary>
 ''' Wraps one UCtlLimitSetting for the box count limit. The edit checkbox decides whether the limit
@@ -127,7 +136,7 @@ Public Class UCtlLimitSettingNum
         End If
     End Sub
 
-    Public Sub InitControl(ByVal objDefine As DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Define.Objects.Auth.CTrackSetting, ByVal intBoxCount As Integer, ByRef objToolTip As ToolTip)
+    Public Sub InitControl(ByVal objDefine As Define.Objects.Auth.CTrackSetting, ByVal intBoxCount As Integer, ByRef objToolTip As ToolTip)
         ' The minimum is raised to the current box count, so a limit below the boxes already held
         ' is rejected. For example, 12 boxes gives Min "12" and MinLength "2".
         Dim objBoxDefine As CDefineItem = objDefine.BoxNumberLimit.Limit.Copy
@@ -139,7 +148,7 @@ Public Class UCtlLimitSettingNum
         LabelLimitSetting = LabelLimitSetting + "*:"
     End Sub
 
-    Public Sub InitControl(ByVal objDefine As DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Define.Objects.Auth.CAuthUserSetting, ByVal intBoxCount As Integer, ByRef objToolTip As ToolTip)
+    Public Sub InitControl(ByVal objDefine As Define.Objects.Auth.CAuthUserSetting, ByVal intBoxCount As Integer, ByRef objToolTip As ToolTip)
         Dim objBoxDefine As CDefineItem = objDefine.BoxNumberLimit.Limit.Copy
         objBoxDefine.Min = intBoxCount.ToString
         objBoxDefine.MinLength = Len(intBoxCount.ToString).ToString

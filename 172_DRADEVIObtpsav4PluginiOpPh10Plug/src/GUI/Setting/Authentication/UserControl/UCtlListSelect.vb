@@ -1,8 +1,12 @@
-' Plug-in 173 compiles this file too, with IOPPH20PLUGIN defined: V3.4's tracks and its own edit states.
+' Plug-ins 173 and 176 compile this file too, with IOPPH20PLUGIN (V3.4's tracks) and IT5PH42PLUGIN (V6.1.3's) defined, and their own edit states.
 #If IOPPH20PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting.Authentication.Parameter
 Imports DRADEVIO.bt.psa.v2.Library.Combo
 Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth
+#ElseIf IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.GUI.Setting.Authentication.Parameter
+Imports DRADEVIO.bt.psa.v2.Library.Combo
+Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.Setting.Authentication.Parameter
 Imports DRADEVIO.bt.psa.v2.Library.Combo

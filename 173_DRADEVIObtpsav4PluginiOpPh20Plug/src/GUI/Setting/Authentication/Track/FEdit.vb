@@ -1,4 +1,4 @@
-' Plug-ins 174, 172, 037 and 169 compile this file too, each with its constant defined: their device data are V6.7's, V4.0's, V4.0.1's and V3.4.5's (MfpData).
+' Plug-ins 174, 172, 037, 169 and 176 compile this file too, each with its constant defined: their device data are V6.7's, V4.0's, V4.0.1's, V3.4.5's and V6.1.3's (MfpData).
 #If IT5PH33PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
@@ -8,6 +8,9 @@ Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
 #ElseIf MITALIOPLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV401
 Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Library
+#ElseIf IT5PH42PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 #ElseIf GSMIOPPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV345
 Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
@@ -15,6 +18,8 @@ Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 #End If
+' The V6 and V7 tracks (176 and the others of that family) hold more: account stop, custom patterns, function permissions.
+#Const V6FAMILY = IT5PH42PLUGIN
 
 Namespace GUI.Setting.Authentication.Track
     ''' <summary>
@@ -41,6 +46,18 @@ Namespace GUI.Setting.Authentication.Track
         ' Plug-in 174's part holds no limit controls for its V6.7 tracks.
         Friend uctlLimit As New UserControl.UCtlLimitSettingAll With {.Name = "uctlLimit", .Left = 12, .Top = 200}
         Friend uctlBoxLimit As New UserControl.UCtlLimitSettingNum With {.Name = "uctlBoxLimit", .Left = 12, .Top = 364}
+#End If
+#If V6FAMILY Then
+        ' The account stop and the custom patterns' switches; the functions' permissions (all, black and white only, none) and the custom patterns.
+        Friend uctlSetting As New UserControl.UCtlCheckList With {.Name = "uctlSetting", .Left = 600, .Top = 12, .Width = 480, .Height = 64}
+        Friend uctlCopy As New UserControl.UCtlListSelect With {.Name = "uctlCopy", .Left = 600, .Top = 84, .Width = 576}
+        Friend uctlScan As New UserControl.UCtlListSelect With {.Name = "uctlScan", .Left = 600, .Top = 110, .Width = 576}
+        Friend uctlFax As New UserControl.UCtlListSelect With {.Name = "uctlFax", .Left = 600, .Top = 136, .Width = 576}
+        Friend uctlPrint As New UserControl.UCtlListSelect With {.Name = "uctlPrint", .Left = 600, .Top = 162, .Width = 576}
+        Friend uctlPrintSend As New UserControl.UCtlListSelect With {.Name = "uctlPrintSend", .Left = 600, .Top = 188, .Width = 576}
+        Friend uctlCopyPattern As New UserControl.UCtlListSelect With {.Name = "uctlCopyPattern", .Left = 600, .Top = 214, .Width = 576}
+        Friend uctlScanPattern As New UserControl.UCtlListSelect With {.Name = "uctlScanPattern", .Left = 600, .Top = 240, .Width = 576}
+        Private myDeviceInfo As MfpData.CDevice
 #End If
         Friend WithEvents btnOK_Acs As New Button With {.Name = "btnOK_Acs", .Left = 388, .Top = 444, .Width = 88}
         Friend btnCancel_Acs As New Button With {.Name = "btnCancel_Acs", .Left = 484, .Top = 444, .Width = 88, .DialogResult = DialogResult.Cancel}
@@ -91,6 +108,22 @@ Namespace GUI.Setting.Authentication.Track
                 .ControlBwSetting.Visible = True
             End With
 #End If
+#If V6FAMILY Then
+            myDeviceInfo = _DeviceInfo
+            Me.ClientSize = New Drawing.Size(1188, 480)
+            btnOK_Acs.Left = 996
+            btnCancel_Acs.Left = 1092
+            Me.Controls.AddRange(New Control() {uctlSetting, uctlCopy, uctlScan, uctlFax, uctlPrint, uctlPrintSend, uctlCopyPattern, uctlScanPattern})
+            Dim strAll() As String = {"All", "BlackOnly", "Off"}
+            Dim strPattern() As String = {"Full", "Standard", "Basic", "Custom1", "Custom2", "Custom3"}
+            InitList(uctlCopy, "lblCopy", strAll)
+            InitList(uctlScan, "lblScan", strAll)
+            InitList(uctlFax, "lblFax", "All", "Off")
+            InitList(uctlPrint, "lblPrint", strAll)
+            InitList(uctlPrintSend, "lblPrintSend", strAll)
+            InitList(uctlCopyPattern, "lblCopyPattern", strPattern)
+            InitList(uctlScanPattern, "lblScanPattern", strPattern)
+#End If
             uctlPassword.LabelTitle = GetText("lblPassword")
             uctlTrackInfo.LabelTitle = GetText("lblTrackInfo")
             uctlPassword.LabelSupplement = ""
@@ -101,6 +134,25 @@ Namespace GUI.Setting.Authentication.Track
             Return CResource.GetResource("GUI.Setting.Authentication.Track.FEdit." & strName, "", "")
         End Function
 
+#If V6FAMILY Then
+        ''' <summary>A function's or pattern's list: its values, each shown by its text (the editor's "cmb" and the value).</summary>
+        Private Sub InitList(ByVal uctl As UserControl.UCtlListSelect, ByVal strLabel As String, ByVal ParamArray strValues() As String)
+            Dim objList As New DRADEVIO.bt.psa.v2.Library.Combo.CComboBoxListItemCollection
+            For Each strValue As String In strValues
+                objList.Add(New DRADEVIO.bt.psa.v2.Library.Combo.CComboBoxListItem(strValue, GetText("cmb" & strValue)))
+            Next
+            uctl.InitControl(ToolTip1)
+            CFormUtility.SetControlStyle(uctl, ToolTip1)
+            uctl.LabelTitle = GetText(strLabel)
+            With uctl.cmbData
+                .DropDownStyle = ComboBoxStyle.DropDownList
+                .DataSource = objList
+                .DisplayMember = "DisplayMember"
+                .ValueMember = "ValueMember"
+            End With
+        End Sub
+
+#End If
         Public Property EditTrackInfo() As MfpData.Device.UserAuth.CTrackInfo
             Get
                 Return myEditTrackInfo
@@ -122,8 +174,25 @@ Namespace GUI.Setting.Authentication.Track
                 uctlFunction.SetData(UserControl.UCtlCheckList.ITEM_BwPrint, .BwPrint.IsPrint, myEditState.BwEnabledCheck)
                 uctlFunction.SetData(UserControl.UCtlCheckList.ITEM_ColorSend, .ColorSend.IsSend, myEditState.ColorSendEnabledCheck)
                 uctlFunction.EndUpdate()
-#If Not IT5PH33PLUGIN Then
+#If V6FAMILY Then
+                uctlSetting.BeginUpdate()
+                uctlSetting.SetData("AccountStop", .IsAccountStop, myEditState.AccountStopSetting)
+                uctlSetting.SetData("GUI.Setting.Authentication.Track.FEdit.chkCopyCustomPattern", .CopyCustomPattern.IsEnable, myEditState.CopyCustomPatternEnable)
+                uctlSetting.SetData("GUI.Setting.Authentication.Track.FEdit.chkScanCustomPattern", .ScanCustomPattern.IsEnable, myEditState.ScanCustomPatternEnable)
+                uctlSetting.EndUpdate()
+                uctlCopy.SetData(.FunctionLimit.EnableCopy2, myEditState.CopyEnabledCheck)
+                uctlScan.SetData(.FunctionLimit.EnableScan2, myEditState.ScanEnabledCheck)
+                uctlFax.SetData(.FunctionLimit.EnableFaxSend2, myEditState.FaxEnabledCheck)
+                uctlPrint.SetData(.FunctionLimit.EnablePrint2, myEditState.PrintEnabledCheck)
+                uctlPrintSend.SetData(.FunctionLimit.EnablePrintSend2, myEditState.PrintSendEnabledCheck)
+                uctlCopyPattern.SetData(.CopyCustomPattern.CustomPattern, myEditState.CopyCustomPattern)
+                uctlScanPattern.SetData(.ScanCustomPattern.CustomPattern, myEditState.ScanCustomPattern)
+                ' The V6 and V7 limit controls read the counters as the page does: the total by the machine's colour, the others by the colour management.
+                uctlLimit.SetData(myEditTrackInfo.TrackSetting, myEditTrackInfo.TrackCounter, myEditTrackInfo.IsExecuteCounterClear, OriginalTrackInfo.TrackSetting, myEditState.LimitSetting, myEditTrackInfo.IsDisplayValue, myDeviceInfo.DeviceData.Authentication.AuthSetting.UserAndTrack, myDeviceInfo.IsMonoMachine)
+#ElseIf Not IT5PH33PLUGIN Then
                 uctlLimit.SetData(myEditTrackInfo.TrackSetting, myEditTrackInfo.TrackCounter, myEditTrackInfo.IsExecuteCounterClear, OriginalTrackInfo.TrackSetting, myEditState.LimitSetting, myEditTrackInfo.IsDisplayValue)
+#End If
+#If Not IT5PH33PLUGIN Then
                 uctlBoxLimit.InitControl(New Define.Objects.Auth.CTrackSetting, TrackBoxCount, ToolTip1)
                 uctlBoxLimit.SetData(myEditTrackInfo.TrackSetting, OriginalTrackInfo.TrackSetting, myEditState.BoxLimitSetting, TrackBoxCount)
 #End If
@@ -142,6 +211,18 @@ Namespace GUI.Setting.Authentication.Track
                 uctlFunction.GetData(UserControl.UCtlCheckList.ITEM_ColorPrint, .ColorPrint.IsPrint, myEditState.ColorEnabledCheck)
                 uctlFunction.GetData(UserControl.UCtlCheckList.ITEM_BwPrint, .BwPrint.IsPrint, myEditState.BwEnabledCheck)
                 uctlFunction.GetData(UserControl.UCtlCheckList.ITEM_ColorSend, .ColorSend.IsSend, myEditState.ColorSendEnabledCheck)
+#If V6FAMILY Then
+                uctlSetting.GetData("AccountStop", .IsAccountStop, myEditState.AccountStopSetting)
+                uctlSetting.GetData("GUI.Setting.Authentication.Track.FEdit.chkCopyCustomPattern", .CopyCustomPattern.IsEnable, myEditState.CopyCustomPatternEnable)
+                uctlSetting.GetData("GUI.Setting.Authentication.Track.FEdit.chkScanCustomPattern", .ScanCustomPattern.IsEnable, myEditState.ScanCustomPatternEnable)
+                uctlCopy.GetData(.FunctionLimit.EnableCopy2, myEditState.CopyEnabledCheck)
+                uctlScan.GetData(.FunctionLimit.EnableScan2, myEditState.ScanEnabledCheck)
+                uctlFax.GetData(.FunctionLimit.EnableFaxSend2, myEditState.FaxEnabledCheck)
+                uctlPrint.GetData(.FunctionLimit.EnablePrint2, myEditState.PrintEnabledCheck)
+                uctlPrintSend.GetData(.FunctionLimit.EnablePrintSend2, myEditState.PrintSendEnabledCheck)
+                uctlCopyPattern.GetData(.CopyCustomPattern.CustomPattern, myEditState.CopyCustomPattern)
+                uctlScanPattern.GetData(.ScanCustomPattern.CustomPattern, myEditState.ScanCustomPattern)
+#End If
 #If Not IT5PH33PLUGIN Then
                 uctlLimit.GetData(myEditTrackInfo.TrackSetting, myEditTrackInfo.IsExecuteCounterClear, myEditState.LimitSetting)
                 uctlBoxLimit.GetData(myEditTrackInfo.TrackSetting, myEditState.BoxLimitSetting)

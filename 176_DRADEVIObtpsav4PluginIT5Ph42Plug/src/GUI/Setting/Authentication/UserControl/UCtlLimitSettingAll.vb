@@ -379,8 +379,8 @@ Public Class UCtlLimitSettingAll
         ' Each call appends the suffix again, so "上限値設定" becomes "上限値設定*:" and a second call gives
         ' "上限値設定*:*:".
         Me.LabelLimitSetting = Me.LabelLimitSetting & "*:"
-        Call CCheckBox.InitControl(Me.chkClearCounter_Acs, objToolTip)
-        Call CCheckBox.InitControl(Me.chkEdit_Acs, objToolTip)
+        Call UserComponent.CCheckBox.InitControl(Me.chkClearCounter_Acs, objToolTip)
+        Call UserComponent.CCheckBox.InitControl(Me.chkEdit_Acs, objToolTip)
     End Sub
 
     Public Overloads Sub InitControl(ByVal objDefine As Global.DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Define.Objects.Auth.CAuthUserSetting, ByRef objToolTip As System.Windows.Forms.ToolTip)
@@ -388,8 +388,8 @@ Public Class UCtlLimitSettingAll
         Me.ctlColor.InitControl(objDefine.ColorPrint.Limit, objToolTip)
         Me.ctlBw.InitControl(objDefine.BwPrint.Limit, objToolTip)
         Me.LabelLimitSetting = Me.LabelLimitSetting & "*:"
-        Call CCheckBox.InitControl(Me.chkClearCounter_Acs, objToolTip)
-        Call CCheckBox.InitControl(Me.chkEdit_Acs, objToolTip)
+        Call UserComponent.CCheckBox.InitControl(Me.chkClearCounter_Acs, objToolTip)
+        Call UserComponent.CCheckBox.InitControl(Me.chkEdit_Acs, objToolTip)
     End Sub
 
     Private Sub chkEdit_Acs_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkEdit_Acs.CheckedChanged
