@@ -1,7 +1,7 @@
 ' The speed-dial editor of the v4 plug-ins, compiled by each with its constant; MfpData is its device data:
 ' 173 (IOPPH20PLUGIN, V3.4), 174 (IT5PH33PLUGIN, V6.7), 035 (DENEBRENNEVOPH10PLUGIN, V7.1), 001 (AMRPH10PLUGIN, V4.1),
 ' 037 (MITALIOPLUGIN, V4.0.1), 038 (GARTALIA, V4.2), 169 (GSMIOPPH10PLUGIN, V3.4.5), 176 (IT5PH42PLUGIN, V6.1.3),
-' 171 (ICARUSPH10PLUGIN, V6.5), 172 (IOPPH10PLUGIN, V4.0).
+' 171 (ICARUSPH10PLUGIN, V6.5), 172 (IOPPH10PLUGIN, V4.0), 170 (PELMEDOR, V6.2).
 #If DENEBRENNEVOPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
@@ -29,6 +29,9 @@ Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
 #ElseIf IOPPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.Library
+#ElseIf PELMEDOR Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV62
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Library
 #Else
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
