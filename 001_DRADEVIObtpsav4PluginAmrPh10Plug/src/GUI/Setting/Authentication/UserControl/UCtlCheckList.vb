@@ -48,6 +48,8 @@ Namespace GUI.Setting.Authentication.UserControl
         Public Const ITEM_FaxSend As String = "ListColumn_FaxEnabled"
         Public Const ITEM_Box As String = "ListColumn_BoxEnabled"
         Public Const ITEM_Print As String = "ListColumn_PrintEnabled"
+        ' The track editor's (173's) colour send.
+        Public Const ITEM_ColorSend As String = "ListColumn_ColorSendEnabled"
 
         Public Sub SetData(ByVal strItem As String, ByVal blnEnable As Boolean, ByVal objCheckBox As Parameter.CCheckBox)
             SetData(strItem, blnEnable)

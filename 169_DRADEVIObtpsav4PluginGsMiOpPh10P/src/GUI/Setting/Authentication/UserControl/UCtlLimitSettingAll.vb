@@ -1,4 +1,4 @@
-' Plug-ins 173, 172 and 037 compile this file too (their track editor), with IOPPH20PLUGIN, IOPPH10PLUGIN or MITALIOPLUGIN defined: their data are V3.4's, V4.0's and V4.0.1's.
+' Plug-ins 173, 172, 037 and 001 compile this file too (their track editor), with IOPPH20PLUGIN, IOPPH10PLUGIN, MITALIOPLUGIN or AMRPH10PLUGIN defined: their data are V3.4's, V4.0's, V4.0.1's and V4.1's.
 #If IOPPH20PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting.Authentication.Parameter
@@ -8,6 +8,9 @@ Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.Setting.Authentication.Param
 #ElseIf MITALIOPLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.UserAuth.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.GUI.Setting.Authentication.Parameter
+#ElseIf AMRPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.UserAuth.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.GUI.Setting.Authentication.Parameter
 #Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device.UserAuth.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.GUI.Setting.Authentication.Parameter
@@ -149,8 +152,8 @@ Namespace GUI.Setting.Authentication.UserControl
             SetEnabled()
         End Sub
 
-#If Not MITALIOPLUGIN Then
-        ' V4.0.1's user counters take the colour management; 037's user editor shows no limits.
+#If Not (MITALIOPLUGIN Or AMRPH10PLUGIN) Then
+        ' V4.0.1's and V4.1's user counters take the colour management; 037's and 001's user editors show no limits.
         ''' <summary>
         ''' マルチテーブルのデータを設定
         ''' </summary>

@@ -1,4 +1,4 @@
-' Plug-ins 174, 172, 037, 169 and 176 compile this file too, each with its constant defined: their device data are V6.7's, V4.0's, V4.0.1's, V3.4.5's and V6.1.3's (MfpData).
+' Plug-ins 174, 172, 037, 001, 169 and 176 compile this file too, each with its constant defined: their device data are V6.7's, V4.0's, V4.0.1's, V4.1's, V3.4.5's and V6.1.3's (MfpData).
 #If IT5PH33PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
@@ -11,6 +11,9 @@ Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Library
 #ElseIf IT5PH42PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+#ElseIf AMRPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV41
+Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Library
 #ElseIf GSMIOPPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV345
 Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
