@@ -644,7 +644,7 @@ Public Class Plugin035Tests
                                                              Find(Of ListView)(dialog, "lstTemplate").Items(1).Selected = True
                                                          Case "FEdit"
                                                              Find(Of TextBox)(dialog, "txtUserName").Text = "carol"
-                                                             Find(Of TextBox)(dialog, "txtPassword").Text = "carol-pass"
+                                                             Find(Of GUI.Setting.Authentication.UserControl.UCtlInputText)(dialog, "uctlPassword").Controls("txtData").Text = "carol-pass"
                                                      End Select
                                                  End Sub)
         Assert.Equal({"FList", "FEdit"}, asked)

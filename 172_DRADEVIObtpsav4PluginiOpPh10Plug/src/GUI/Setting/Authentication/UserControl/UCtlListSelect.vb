@@ -1,4 +1,4 @@
-' Plug-ins 173 and 176 compile this file too, with IOPPH20PLUGIN (V3.4's tracks) and IT5PH42PLUGIN (V6.1.3's) defined, and their own edit states.
+' Plug-ins 173, 176 and 035 compile this file too, with IOPPH20PLUGIN (V3.4's tracks), IT5PH42PLUGIN (V6.1.3's) and DENEBRENNEVOPH10PLUGIN (V7.1's) defined, and their own edit states.
 #If IOPPH20PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting.Authentication.Parameter
 Imports DRADEVIO.bt.psa.v2.Library.Combo
@@ -7,6 +7,10 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.GUI.Setting.Authentication.Parameter
 Imports DRADEVIO.bt.psa.v2.Library.Combo
 Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.Setting.Authentication.Parameter
+Imports DRADEVIO.bt.psa.v2.Library.Combo
+Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh10Plugin.GUI.Setting.Authentication.Parameter
 Imports DRADEVIO.bt.psa.v2.Library.Combo

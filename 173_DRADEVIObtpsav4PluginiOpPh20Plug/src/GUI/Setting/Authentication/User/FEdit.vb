@@ -17,6 +17,9 @@ Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Library
 #ElseIf ICARUSPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
 #Else
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
@@ -35,14 +38,14 @@ Namespace GUI.Setting.Authentication.User
 
         Friend ToolTip1 As New ToolTip
         Friend lblUserName As New Label With {.Name = "lblUserName", .Left = 12, .Top = 16, .AutoSize = True}
-        Friend txtUserName As New TextBox With {.Name = "txtUserName", .Left = 128, .Top = 12, .Width = 364}
-        Friend uctlPassword As New UserControl.UCtlInputText With {.Name = "uctlPassword", .Left = 12, .Top = 44, .Width = 480, .PasswordChar = "*"c}
-        Friend uctlMailAddress As New UserControl.UCtlInputText With {.Name = "uctlMailAddress", .Left = 12, .Top = 72, .Width = 480}
-        Friend uctlTrack As New UserControl.UCtlListSelect With {.Name = "uctlTrack", .Left = 12, .Top = 100, .Width = 480}
+        Friend txtUserName As New TextBox With {.Name = "txtUserName", .Left = 224, .Top = 12, .Width = 364}
+        Friend uctlPassword As New UserControl.UCtlInputText With {.Name = "uctlPassword", .Left = 12, .Top = 44, .Width = 576, .PasswordChar = "*"c}
+        Friend uctlMailAddress As New UserControl.UCtlInputText With {.Name = "uctlMailAddress", .Left = 12, .Top = 72, .Width = 576}
+        Friend uctlTrack As New UserControl.UCtlListSelect With {.Name = "uctlTrack", .Left = 12, .Top = 100, .Width = 576}
         Friend lblFunction As New Label With {.Name = "lblFunction", .Left = 12, .Top = 132, .AutoSize = True}
-        Friend uctlFunction As New UserControl.UCtlCheckList With {.Name = "uctlFunction", .Left = 128, .Top = 132, .Width = 364, .Height = 124}
-        Friend WithEvents btnOK_Acs As New Button With {.Name = "btnOK_Acs", .Left = 308, .Top = 268, .Width = 88}
-        Friend btnCancel_Acs As New Button With {.Name = "btnCancel_Acs", .Left = 404, .Top = 268, .Width = 88, .DialogResult = DialogResult.Cancel}
+        Friend uctlFunction As New UserControl.UCtlCheckList With {.Name = "uctlFunction", .Left = 224, .Top = 132, .Width = 364, .Height = 124}
+        Friend WithEvents btnOK_Acs As New Button With {.Name = "btnOK_Acs", .Left = 404, .Top = 268, .Width = 88}
+        Friend btnCancel_Acs As New Button With {.Name = "btnCancel_Acs", .Left = 500, .Top = 268, .Width = 88, .DialogResult = DialogResult.Cancel}
         Private myEditUserInfo As MfpData.Device.UserAuth.CUserInfo
         Private mySingle As Boolean
         ' The fields' edit states: EditState's when several users are edited, else each field is the user's own.
@@ -82,7 +85,7 @@ Namespace GUI.Setting.Authentication.User
             mySingle = _Single
             Me.Name = "FEdit"
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
-            Me.ClientSize = New Drawing.Size(504, 308)
+            Me.ClientSize = New Drawing.Size(600, 308)
             Me.Controls.AddRange(New Control() {lblUserName, txtUserName, uctlPassword, uctlMailAddress, uctlTrack, lblFunction, uctlFunction, btnOK_Acs, btnCancel_Acs})
             Me.AcceptButton = btnOK_Acs
             Me.CancelButton = btnCancel_Acs

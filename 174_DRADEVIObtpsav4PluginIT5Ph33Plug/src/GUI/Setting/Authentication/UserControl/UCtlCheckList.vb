@@ -11,6 +11,9 @@ Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
 #ElseIf MITALIOPLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.GUI.Setting.Authentication.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Library
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.Setting.Authentication.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.GUI.Setting.Authentication.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
