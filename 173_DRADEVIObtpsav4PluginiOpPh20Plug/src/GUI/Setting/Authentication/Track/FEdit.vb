@@ -1,4 +1,4 @@
-' Plug-ins 174, 172, 037, 001, 169 and 176 compile this file too, each with its constant defined: their device data are V6.7's, V4.0's, V4.0.1's, V4.1's, V3.4.5's and V6.1.3's (MfpData).
+' Plug-ins 174, 172, 037, 001, 169, 176 and 171 compile this file too, each with its constant defined: their device data are V6.7's, V4.0's, V4.0.1's, V4.1's, V3.4.5's, V6.1.3's and V6.5's (MfpData).
 #If IT5PH33PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
@@ -14,6 +14,9 @@ Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 #ElseIf AMRPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV41
 Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Library
+#ElseIf ICARUSPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
+Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
 #ElseIf GSMIOPPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV345
 Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
@@ -21,8 +24,8 @@ Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 #End If
-' The V6 and V7 tracks (176 and the others of that family) hold more: account stop, custom patterns, function permissions.
-#Const V6FAMILY = IT5PH42PLUGIN
+' The V6 and V7 tracks (176, 171) hold more: account stop, custom patterns, function permissions.
+#Const V6FAMILY = IT5PH42PLUGIN OrElse ICARUSPH10PLUGIN
 
 Namespace GUI.Setting.Authentication.Track
     ''' <summary>
@@ -144,9 +147,9 @@ Namespace GUI.Setting.Authentication.Track
             For Each strValue As String In strValues
                 objList.Add(New DRADEVIO.bt.psa.v2.Library.Combo.CComboBoxListItem(strValue, GetText("cmb" & strValue)))
             Next
-            uctl.InitControl(ToolTip1)
             CFormUtility.SetControlStyle(uctl, ToolTip1)
             uctl.LabelTitle = GetText(strLabel)
+            uctl.InitControl(ToolTip1)
             With uctl.cmbData
                 .DropDownStyle = ComboBoxStyle.DropDownList
                 .DataSource = objList
