@@ -63,6 +63,10 @@ Namespace GUI.Setting.Address.SpeedDial
         Friend ctlFtp As UserControl.UCtlFtp
         Friend ctlWebDav As UserControl.UCtlWebDav
         Friend ctlIfax As UserControl.UCtlIfax
+#If DENEBRENNEVOPH10PLUGIN Or AMRPH10PLUGIN Or MITALIOPLUGIN Or IOPPH10PLUGIN Or IT5PH33PLUGIN Then
+        Friend ctlIpAddFax As UserControl.UCtlIPAddressFax
+        Friend ctlSipFax As UserControl.UCtlSipFax
+#End If
         Private myEditAbbr As MfpData.Device.Address.CAbbr
         Private ReadOnly myParameterInfo As CParameterInfo
         Private ReadOnly myDeviceInfo As MfpData.CDevice
@@ -153,6 +157,18 @@ Namespace GUI.Setting.Address.SpeedDial
                         ctlIfax.InitControl(objDefine.IfaxMode, lblNecessary, ToolTip1)
                         ctlIfax.ObjectToGUI(.IfaxMode, myEditAbbr.FaxConfiguration.IfaxMode.Capability)
                         objPage = ctlIfax
+#If DENEBRENNEVOPH10PLUGIN Or AMRPH10PLUGIN Or MITALIOPLUGIN Or IOPPH10PLUGIN Or IT5PH33PLUGIN Then
+                    Case MfpData.Device.Common.CEnumDefine.SendModeType.IPAddressFax
+                        ctlIpAddFax = New UserControl.UCtlIPAddressFax
+                        ctlIpAddFax.InitControl(objDefine.IPAddressFaxMode, lblNecessary, ToolTip1)
+                        ctlIpAddFax.ObjectToGUI(.IPAddressFaxMode)
+                        objPage = ctlIpAddFax
+                    Case MfpData.Device.Common.CEnumDefine.SendModeType.SipFax
+                        ctlSipFax = New UserControl.UCtlSipFax
+                        ctlSipFax.InitControl(objDefine.SipFaxMode, lblNecessary, ToolTip1)
+                        ctlSipFax.ObjectToGUI(.SipFaxMode)
+                        objPage = ctlSipFax
+#End If
                 End Select
             End With
             pnlAddress.Controls.Clear()
@@ -181,6 +197,12 @@ Namespace GUI.Setting.Address.SpeedDial
                         ctlWebDav.GUIToObject(.WebDavMode)
                     Case MfpData.Device.Common.CEnumDefine.SendModeType.Ifax
                         ctlIfax.GUIToObject(.IfaxMode, myEditAbbr.FaxConfiguration.IfaxMode.Capability)
+#If DENEBRENNEVOPH10PLUGIN Or AMRPH10PLUGIN Or MITALIOPLUGIN Or IOPPH10PLUGIN Or IT5PH33PLUGIN Then
+                    Case MfpData.Device.Common.CEnumDefine.SendModeType.IPAddressFax
+                        ctlIpAddFax.GUIToObject(.IPAddressFaxMode)
+                    Case MfpData.Device.Common.CEnumDefine.SendModeType.SipFax
+                        ctlSipFax.GUIToObject(.SipFaxMode)
+#End If
                 End Select
             End With
         End Sub
