@@ -38,6 +38,9 @@ Namespace GUI.UserComponent
         ''' <summary>The note shown beside the input (set by the designer).</summary>
         Public Property SupplementText() As String = ""
 
+        ''' <summary>The note UCtlInputText (LabelSupplement) reads and sets; a text box shows no label of its own.</summary>
+        Friend lblSupplement As New Label
+
         ''' <summary>True when the text is shown but cannot be changed.</summary>
         Public Property TextReadOnly() As Boolean
             Get

@@ -29,6 +29,9 @@ Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Define.Objects.Defines.Parameter
 #ElseIf MITALIOPLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Define.Objects.Defines.Parameter
+#ElseIf PELMEDOR Then
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Library
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Define.Objects.Defines.Parameter
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Define.Objects.Defines.Parameter
@@ -52,7 +55,7 @@ Namespace GUI.UserComponent
                     itemName = itemName.Replace(":", "")
                 End If
                 Call CTitle.DispToolTip(objComboBox, objToolTip, itemName, strMessage)
-#If Not IOPPH20PLUGIN AndAlso Not IOPPH10PLUGIN AndAlso Not ICARUSPH10PLUGIN AndAlso Not AMRPH10PLUGIN AndAlso Not IT5PH33PLUGIN AndAlso Not GSMIOPPH10PLUGIN AndAlso Not MITALIOPLUGIN Then
+#If Not IOPPH20PLUGIN AndAlso Not IOPPH10PLUGIN AndAlso Not ICARUSPH10PLUGIN AndAlso Not AMRPH10PLUGIN AndAlso Not IT5PH33PLUGIN AndAlso Not GSMIOPPH10PLUGIN AndAlso Not MITALIOPLUGIN AndAlso Not PELMEDOR Then
                 ' CTitle leaves DispNecessary out for the plug-ins named here.
                 ' Without a define item the label is left as it is and never marked as required.
                 If objDefineItem IsNot Nothing Then

@@ -20,6 +20,9 @@ Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
 #ElseIf DENEBRENNEVOPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
+#ElseIf PELMEDOR Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV62
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Library
 #Else
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library

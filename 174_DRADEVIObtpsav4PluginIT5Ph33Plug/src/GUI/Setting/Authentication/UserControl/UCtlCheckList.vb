@@ -14,6 +14,9 @@ Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Library
 #ElseIf DENEBRENNEVOPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.Setting.Authentication.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
+#ElseIf PELMEDOR Then
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.Setting.Authentication.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Library
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.GUI.Setting.Authentication.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
