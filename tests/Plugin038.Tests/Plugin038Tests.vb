@@ -513,4 +513,20 @@ Public Class Plugin038Tests
         Assert.Contains("Office", reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Select(Function(t) t.TrackSetting.TrackName))
     End Sub
 
+    <Fact>
+    Public Sub TrackStoppedInItsEditorOnThePageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim trackView As Form = ShowFunction(view, CGartaLiaTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
+        Find(Of ListView)(trackView, "lstTrack").Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "Office").Selected = True
+        ' The user ticks Stop account in the track's list of functions.
+        Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(trackView, "btnEdit_AcsD").PerformClick(),
+                                          Sub(dialog)
+                                              Dim functions As CheckedListBox = Find(Of GUI.Setting.Authentication.UserControl.UCtlCheckList)(dialog, "uctlFunction").Controls.OfType(Of CheckedListBox).Single()
+                                              functions.SetItemChecked(functions.Items.IndexOf("Stop account"), True)
+                                          End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.True(reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Single(Function(t) t.TrackSetting.TrackName = "Office").TrackSetting.IsAccountStop)
+    End Sub
 End Class

@@ -1,4 +1,4 @@
-' Plug-ins 173, 172, 037 and 001 compile this file too (their track editor), with IOPPH20PLUGIN, IOPPH10PLUGIN, MITALIOPLUGIN or AMRPH10PLUGIN defined: their data are V3.4's, V4.0's, V4.0.1's and V4.1's.
+' Plug-ins 173, 172, 037, 001 and 038 compile this file too (their track editor), with IOPPH20PLUGIN, IOPPH10PLUGIN, MITALIOPLUGIN, AMRPH10PLUGIN or GARTALIA defined: their data are V3.4's, V4.0's, V4.0.1's, V4.1's and V4.2's.
 #If IOPPH20PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting.Authentication.Parameter
@@ -11,6 +11,9 @@ Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.GUI.Setting.Authentication.Parameter
 #ElseIf AMRPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.UserAuth.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.GUI.Setting.Authentication.Parameter
+#ElseIf GARTALIA Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.Setting.Authentication.Parameter
 #Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device.UserAuth.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.GUI.Setting.Authentication.Parameter
@@ -152,8 +155,8 @@ Namespace GUI.Setting.Authentication.UserControl
             SetEnabled()
         End Sub
 
-#If Not (MITALIOPLUGIN Or AMRPH10PLUGIN) Then
-        ' V4.0.1's and V4.1's user counters take the colour management; 037's and 001's user editors show no limits.
+#If Not (MITALIOPLUGIN Or AMRPH10PLUGIN Or GARTALIA) Then
+        ' V4.0.1's, V4.1's and V4.2's user counters take the colour management; 037's, 001's and 038's user editors show no limits.
         ''' <summary>
         ''' マルチテーブルのデータを設定
         ''' </summary>

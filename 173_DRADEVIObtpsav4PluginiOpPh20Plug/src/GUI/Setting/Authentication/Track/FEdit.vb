@@ -1,4 +1,4 @@
-' Plug-ins 174, 172, 037, 001, 169, 176 and 171 compile this file too, each with its constant defined: their device data are V6.7's, V4.0's, V4.0.1's, V4.1's, V3.4.5's, V6.1.3's and V6.5's (MfpData).
+' Plug-ins 174, 172, 037, 001, 038, 169, 176 and 171 compile this file too, each with its constant defined: their device data are V6.7's, V4.0's, V4.0.1's, V4.1's, V4.2's, V3.4.5's, V6.1.3's and V6.5's (MfpData).
 #If IT5PH33PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
@@ -17,6 +17,9 @@ Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.Library
 #ElseIf ICARUSPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
+#ElseIf GARTALIA Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV42
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
 #ElseIf GSMIOPPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV345
 Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
@@ -179,6 +182,10 @@ Namespace GUI.Setting.Authentication.Track
                 uctlFunction.SetData(UserControl.UCtlCheckList.ITEM_ColorPrint, .ColorPrint.IsPrint, myEditState.ColorEnabledCheck)
                 uctlFunction.SetData(UserControl.UCtlCheckList.ITEM_BwPrint, .BwPrint.IsPrint, myEditState.BwEnabledCheck)
                 uctlFunction.SetData(UserControl.UCtlCheckList.ITEM_ColorSend, .ColorSend.IsSend, myEditState.ColorSendEnabledCheck)
+#If GARTALIA Then
+                ' V4.2's tracks can be stopped; the page moves the account stop too.
+                uctlFunction.SetData("AccountStop", .IsAccountStop, myEditState.AccountStopSetting)
+#End If
                 uctlFunction.EndUpdate()
 #If V6FAMILY Then
                 uctlSetting.BeginUpdate()
@@ -217,6 +224,9 @@ Namespace GUI.Setting.Authentication.Track
                 uctlFunction.GetData(UserControl.UCtlCheckList.ITEM_ColorPrint, .ColorPrint.IsPrint, myEditState.ColorEnabledCheck)
                 uctlFunction.GetData(UserControl.UCtlCheckList.ITEM_BwPrint, .BwPrint.IsPrint, myEditState.BwEnabledCheck)
                 uctlFunction.GetData(UserControl.UCtlCheckList.ITEM_ColorSend, .ColorSend.IsSend, myEditState.ColorSendEnabledCheck)
+#If GARTALIA Then
+                uctlFunction.GetData("AccountStop", .IsAccountStop, myEditState.AccountStopSetting)
+#End If
 #If V6FAMILY Then
                 uctlSetting.GetData("AccountStop", .IsAccountStop, myEditState.AccountStopSetting)
                 uctlSetting.GetData("GUI.Setting.Authentication.Track.FEdit.chkCopyCustomPattern", .CopyCustomPattern.IsEnable, myEditState.CopyCustomPatternEnable)
