@@ -276,7 +276,7 @@ Public Class Plugin176Tests
                                                                Find(Of ListView)(dialog, "lstAuthTemplate").Items(1).Selected = True
                                                            Case "FEdit"
                                                                Find(Of TextBox)(dialog, "txtUserName").Text = "carol"
-                                                               Find(Of TextBox)(dialog, "txtPassword").Text = "carol-pass"
+                                                               Find(Of GUI.Setting.Authentication.UserControl.UCtlInputText)(dialog, "uctlPassword").Controls("txtData").Text = "carol-pass"
                                                        End Select
                                                    End Sub))
         ' The tracks page's Add: the track template list (its default taken), then the track's editor.
@@ -333,13 +333,13 @@ Public Class Plugin176Tests
         list.Items(Column(list, 1).ToList().IndexOf("bob")).Selected = True
         Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(userView, "btnEdit_AcsD").PerformClick(),
                                           Sub(dialog) Find(Of TextBox)(dialog, "txtUserName").Text = "robert"))
-        ' Both rows (as a Ctrl+click adds alice): the editor's password, as typed, goes to each.
+        ' Both rows (as a Ctrl+click adds alice): their passwords differ, so the password is ticked for editing, and as typed goes to each.
         list.Items(Column(list, 1).ToList().IndexOf("alice")).Selected = True
         Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(userView, "btnEdit_AcsD").PerformClick(),
                                           Sub(dialog)
-                                              Dim password As TextBox = Find(Of TextBox)(dialog, "txtPassword")
-                                              password.Text = "shared-2026"
-                                              password.Modified = True
+                                              Dim password As Control = Find(Of GUI.Setting.Authentication.UserControl.UCtlInputText)(dialog, "uctlPassword")
+                                              Find(Of CheckBox)(password, "chkEdit_Acs").Checked = True
+                                              password.Controls("txtData").Text = "shared-2026"
                                           End Sub))
         Assert.True(Find(Of Button)(view, "btnWrite_AcsD").Enabled)
         Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())

@@ -74,7 +74,7 @@ Public Class UCtlListSelect
 
     Public Sub InitControl(ByRef objToolTip As ToolTip)
 
-        CCheckBox.InitControl(Me.chkEdit_Acs, objToolTip)
+        UserComponent.CCheckBox.InitControl(Me.chkEdit_Acs, objToolTip)
         UserComponent.CComboBox.InitControl(Nothing, Me.cmbData, Me.lblTitle_Acs, objToolTip)
 
     End Sub

@@ -23,6 +23,12 @@ Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
 #ElseIf PELMEDOR Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV62
 Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Library
+#ElseIf GSMIOPPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV345
+Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
+#ElseIf IT5PH42PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 #Else
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
