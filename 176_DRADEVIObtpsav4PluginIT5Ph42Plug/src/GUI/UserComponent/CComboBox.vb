@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On 
 Imports System.Windows.Forms
-' Plug-ins 035, 038 and the plug-ins compiling 173's user editor compile this file too, with their constant defined.
+' Plug-ins 035, 038 and the plug-ins compiling 173's user or track editor compile this file too, with their constant defined.
 #If GARTALIA Then
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
 Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Define.Objects.Defines.Parameter

@@ -6,17 +6,19 @@ Namespace Define.Objects.Auth
         Public Property Limit() As New CDefineItem
     End Class
 
-    ''' <summary>The definitions of a track's output limits.</summary>
+    ''' <summary>The definitions of a track's output and box limits.</summary>
     Public Class CTrackSetting
         Public Property TotalPrint() As New CLimitDefine
         Public Property ColorPrint() As New CLimitDefine
         Public Property BwPrint() As New CLimitDefine
+        Public Property BoxNumberLimit() As New CLimitDefine
     End Class
 
-    ''' <summary>The definitions of a user's output limits.</summary>
+    ''' <summary>The definitions of a user's output and box limits.</summary>
     Public Class CAuthUserSetting
         Public Property TotalPrint() As New CLimitDefine
         Public Property ColorPrint() As New CLimitDefine
         Public Property BwPrint() As New CLimitDefine
+        Public Property BoxNumberLimit() As New CLimitDefine
     End Class
 End Namespace

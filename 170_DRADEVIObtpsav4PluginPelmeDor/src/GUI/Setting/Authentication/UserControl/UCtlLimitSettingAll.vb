@@ -338,10 +338,10 @@ Public Class UCtlLimitSettingAll
         LabelLimitSetting = LabelLimitSetting & "*:"
 
         'カウンタクリアチェックを設定
-        Call CCheckBox.InitControl(chkClearCounter_Acs, objToolTip)
+        Call UserComponent.CCheckBox.InitControl(chkClearCounter_Acs, objToolTip)
 
         '編集値チェックを設定
-        Call CCheckBox.InitControl(chkEdit_Acs, objToolTip)
+        Call UserComponent.CCheckBox.InitControl(chkEdit_Acs, objToolTip)
 
     End Sub
 
@@ -364,10 +364,10 @@ Public Class UCtlLimitSettingAll
         LabelLimitSetting = LabelLimitSetting & "*:"
 
         'カウンタクリアチェックを設定
-        Call CCheckBox.InitControl(chkClearCounter_Acs, objToolTip)
+        Call UserComponent.CCheckBox.InitControl(chkClearCounter_Acs, objToolTip)
 
         '編集値チェックを設定
-        Call CCheckBox.InitControl(chkEdit_Acs, objToolTip)
+        Call UserComponent.CCheckBox.InitControl(chkEdit_Acs, objToolTip)
 
     End Sub
 

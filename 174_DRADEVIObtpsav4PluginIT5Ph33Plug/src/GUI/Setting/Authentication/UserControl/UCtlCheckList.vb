@@ -1,4 +1,4 @@
-' The plug-ins compiling 173's user editor without a check list of their own compile this file too, with their constant defined.
+' The plug-ins compiling 173's user or track editor without a check list of their own compile this file too, with their constant defined.
 #If IOPPH20PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting.Authentication.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
