@@ -20,7 +20,7 @@ Namespace GUI.Setting.Address.SpeedDial
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
             Me.ClientSize = New Drawing.Size(284, 256)
             For i As Integer = 0 To myModes.Length - 1
-                Dim rdo As New RadioButton With {.Name = "rdo" & myModes(i) & "_Acs", .Left = 12, .Top = 20 + i * 28, .Width = 220, .Text = myModes(i), .Checked = (i = 0)}
+                Dim rdo As New RadioButton With {.Name = "rdo" & myModes(i) & "_Acs", .Left = 12, .Top = 20 + i * 24, .Width = 220, .Text = myModes(i), .Checked = (i = 0)}
                 myButtons.Add(rdo)
                 ctlSendMode.Controls.Add(rdo)
             Next
