@@ -93,7 +93,7 @@ Public Class Plugin037Tests
         Assert.Equal({"alice", "bob"}, view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Where(Function(u) u.AuthUserSetting.UserType = "User").Select(Function(u) u.AuthUserSetting.UserName))
 
         Dim abbrView As Form = ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
-        Assert.Equal({"Sales", "Support", "Accounts"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
+        Assert.Equal({"Sales", "Support", "Accounts", ""}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Take(4).Select(Function(i) i.SubItems(2).Text))
         ' The users', tracks' and device's pages open on the loaded data.
         ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
         ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
@@ -122,6 +122,29 @@ Public Class Plugin037Tests
 
         Dim reopened As FDeviceView = Open(NewPlugin())
         Assert.Equal({"Sales", "Service desk", "Accounts"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
+    End Sub
+
+    <Fact>
+    Public Sub FreeSpeedDialGivenAnEmailAddressOnThePageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim abbrView As Form = ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        ' The first free number (the stand-in holds 1 to 3) asks its send mode, then the editor shows
+        ' the e-mail page, where the user names the entry and types its address.
+        Find(Of ListView)(abbrView, "lstAbbr").Items(3).Selected = True
+        Assert.Equal({"FSelectMode", "FSingleEdit"}, Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(),
+                                                              Sub(dialog)
+                                                                  If dialog.Name = "FSelectMode" Then
+                                                                      Find(Of RadioButton)(dialog, "rdoEmail_Acs").Checked = True
+                                                                  Else
+                                                                      Find(Of TextBox)(dialog, "txtName").Text = "Lab mail"
+                                                                      Find(Of GUI.UserComponent.PsaInputText)(Find(Of GUI.Setting.Address.UserControl.UCtlEmail)(dialog, "ctlEmail"), "txtAddress").Text = "lab@example.com"
+                                                                  End If
+                                                              End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim abbrs As CAbbrCollection = Open(NewPlugin()).TargetDevice.DeviceData.Address.AbbrCollection
+        Assert.Equal({"Sales", "Support", "Accounts", "Lab mail"}, Registered(abbrs))
+        Assert.Equal("lab@example.com", abbrs(3).SendConfiguration.AddressInfo.EmailMode.ToInfo)
     End Sub
 
     <Fact>

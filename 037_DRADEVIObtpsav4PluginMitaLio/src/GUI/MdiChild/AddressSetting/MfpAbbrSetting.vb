@@ -4,9 +4,9 @@ Imports DRADEVIO.bt.psa.v4.Plugin.MitaLio.Library
 
 Namespace GUI.MdiChild.AddressSetting
     ''' <summary>
-    ''' The speed-dial list of the address book: one row per registered speed dial; Edit opens the
-    ''' speed-dial editor, Delete marks the selected entries deleted (an entry added here and not
-    ''' written yet goes back to empty).
+    ''' The speed-dial list of the address book: one row per speed-dial number, free ones too; Edit
+    ''' opens the speed-dial editor (a free number first asks its send mode), Delete marks the selected
+    ''' entries deleted (an entry added here and not written yet goes back to empty).
     ''' </summary>
     Public Class MfpAbbrSetting
         Inherits AbstractMfpView
@@ -47,7 +47,7 @@ Namespace GUI.MdiChild.AddressSetting
             lstAbbr.Items.Clear()
             For i As Integer = 0 To AbbrCollection.Count - 1
                 Dim objAbbr As DataObjectV401.Device.Address.CAbbr = AbbrCollection(i)
-                If objAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered OrElse objAbbr.EditFlag = CEnumDefine.EEditFlag.Deleted Then Continue For
+                If objAbbr.EditFlag = CEnumDefine.EEditFlag.Deleted Then Continue For
                 Dim item As New ListViewItem(m_ParameterInfo.GetStatusMessage(objAbbr.EditFlag)) With {.Tag = i}
                 item.SubItems.Add(objAbbr.AbbrNo)
                 item.SubItems.Add(objAbbr.Name)
@@ -77,11 +77,19 @@ Namespace GUI.MdiChild.AddressSetting
         Private Sub btnEdit_AcsD_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnEdit_AcsD.Click, lstAbbr.DoubleClick
             If lstAbbr.SelectedItems.Count <> 1 Then Return
             Dim intIndex As Integer = CInt(lstAbbr.SelectedItems(0).Tag)
+            Dim objAbbr As DataObjectV401.Device.Address.CAbbr = AbbrCollection(intIndex).Copy()
+            If objAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
+                Using objSelect As New Setting.Address.SpeedDial.FSelectMode(m_ParameterInfo, m_DeviceInfo)
+                    objSelect.EditAbbr = objAbbr
+                    If objSelect.ShowDialog() <> DialogResult.OK Then Return
+                End Using
+            End If
             Using objEdit As New Setting.Address.SpeedDial.FSingleEdit(m_ParameterInfo, m_DeviceInfo)
                 objEdit.OriginalAbbr = m_DeviceInfo.DeviceDataB02.Address.AbbrCollection(intIndex)
-                objEdit.EditAbbr = AbbrCollection(intIndex).Copy()
+                objEdit.EditAbbr = objAbbr
                 If objEdit.ShowDialog() = DialogResult.OK Then
                     If objEdit.EditAbbr.EditFlag = CEnumDefine.EEditFlag.Registered Then objEdit.EditAbbr.EditFlag = CEnumDefine.EEditFlag.Modified
+                    If objEdit.EditAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then objEdit.EditAbbr.EditFlag = CEnumDefine.EEditFlag.Appended
                     AbbrCollection(intIndex) = objEdit.EditAbbr
                     DispListView()
                     m_ParameterInfo.UpdateTree(m_DeviceInfo)
