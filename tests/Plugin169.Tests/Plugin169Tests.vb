@@ -123,6 +123,31 @@ Public Class Plugin169Tests
     End Sub
 
     <Fact>
+    Public Sub FreeSpeedDialGivenAnEmailAddressOnThePageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim abbrView As Form = ShowFunction(view, CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Dim list As ListView = Find(Of ListView)(abbrView, "lstAbbr")
+        ' The first free number (the stand-in holds 1 to 3) asks its send mode, then the editor shows
+        ' the e-mail page, where the user names the entry and types its address.
+        list.SelectedItems.Clear()
+        list.Items(3).Selected = True
+        Assert.Equal({"FSelectMode", "FSingleEdit"}, Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(),
+                                                              Sub(dialog)
+                                                                  If dialog.Name = "FSelectMode" Then
+                                                                      Find(Of RadioButton)(dialog, "rdoEmail_Acs").Checked = True
+                                                                  Else
+                                                                      Find(Of TextBox)(dialog, "txtName").Text = "Lab mail"
+                                                                      Find(Of GUI.UserComponent.PsaInputText)(Find(Of GUI.Setting.Address.UserControl.UCtlEmail)(dialog, "ctlEmail"), "txtAddress").Text = "lab@example.com"
+                                                                  End If
+                                                              End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim abbrs As CAbbrCollection = Open(NewPlugin()).TargetDevice.DeviceData.Address.AbbrCollection
+        Assert.Equal({"Sales", "Support", "Accounts", "Lab mail"}, Registered(abbrs))
+        Assert.Equal("lab@example.com", abbrs(3).SendConfiguration.AddressInfo.EmailMode.ToInfo)
+    End Sub
+
+    <Fact>
     Public Sub LocalFileSavedAndOpenedAgainGivesTheSameData()
         Dim plugin As CGsMiOpPh10Plugin = NewPlugin()
         Dim view As FDeviceView = Open(plugin)

@@ -19,8 +19,9 @@ Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV345
 
 Namespace GUI.MdiChild.AddressSetting
     ''' <summary>
-    ''' The speed-dial list of the address book: one row per registered entry; Edit opens the
-    ''' speed-dial editor, Delete marks the selected entries deleted.
+    ''' The speed-dial list of the address book: one row per registered entry (for 169 free numbers
+    ''' too); Edit opens the speed-dial editor (169's free number first asks its send mode), Delete
+    ''' marks the selected entries deleted.
     ''' </summary>
     Public Class MfpAbbrSetting
         Inherits AbstractMfpView
@@ -58,7 +59,12 @@ Namespace GUI.MdiChild.AddressSetting
             lstAbbr.Items.Clear()
             For i As Integer = 0 To AbbrCollection.Count - 1
                 Dim objAbbr As MfpData.Device.Address.CAbbr = AbbrCollection(i)
+#If IT5PH42PLUGIN Then
                 If objAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered OrElse objAbbr.EditFlag = CEnumDefine.EEditFlag.Deleted Then Continue For
+#Else
+                ' 169 lists its free numbers too: Edit asks a free one's send mode first.
+                If objAbbr.EditFlag = CEnumDefine.EEditFlag.Deleted Then Continue For
+#End If
                 Dim item As New ListViewItem(m_ParameterInfo.GetStatusMessage(objAbbr.EditFlag)) With {.Tag = i}
                 item.SubItems.Add(objAbbr.AbbrNo)
                 item.SubItems.Add(objAbbr.Name)
@@ -91,10 +97,20 @@ Namespace GUI.MdiChild.AddressSetting
         Private Sub btnEdit_AcsD_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnEdit_AcsD.Click, lstAbbr.DoubleClick
             If lstAbbr.SelectedItems.Count <> 1 Then Return
             Dim intIndex As Integer = CInt(lstAbbr.SelectedItems(0).Tag)
+            Dim objAbbr As MfpData.Device.Address.CAbbr = AbbrCollection(intIndex).Copy()
+#If Not IT5PH42PLUGIN Then
+            If objAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
+                Using objSelect As New Setting.Address.SpeedDial.FSelectMode(m_ParameterInfo, m_DeviceInfo)
+                    objSelect.EditAbbr = objAbbr
+                    If objSelect.ShowDialog() <> DialogResult.OK Then Return
+                End Using
+            End If
+#End If
             Using objEdit As New Setting.Address.SpeedDial.FSingleEdit(m_ParameterInfo, m_DeviceInfo)
-                objEdit.EditAbbr = AbbrCollection(intIndex).Copy()
+                objEdit.EditAbbr = objAbbr
                 If objEdit.ShowDialog() = DialogResult.OK Then
                     If objEdit.EditAbbr.EditFlag = CEnumDefine.EEditFlag.Registered Then objEdit.EditAbbr.EditFlag = CEnumDefine.EEditFlag.Modified
+                    If objEdit.EditAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then objEdit.EditAbbr.EditFlag = CEnumDefine.EEditFlag.Appended
                     AbbrCollection(intIndex) = objEdit.EditAbbr
                     DispListView()
                     m_ParameterInfo.UpdateTree(m_DeviceInfo)

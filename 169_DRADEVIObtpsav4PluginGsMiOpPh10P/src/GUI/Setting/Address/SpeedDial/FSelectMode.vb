@@ -173,14 +173,31 @@ Public Class FSelectMode
     End Sub
 
     ''' <summary>
+    ''' Offers only the send modes the device supports (the speed dial has no send group).
+    ''' </summary>
+    Private Sub ctlSendGroup_SetEnable()
+        With ctlSendMode
+            .EmailEnabled = myParameterInfo.IsSupportEmail(myDeviceInfo)
+            .FtpEnabled = myParameterInfo.IsSupportFtp(myDeviceInfo, "")
+            .SmbEnabled = myParameterInfo.IsSupportSmb(myDeviceInfo, "")
+            .WebDavEnabled = myParameterInfo.IsSupportWebDAV(myDeviceInfo)
+            .FaxEnabled = myParameterInfo.IsSupportFax(myDeviceInfo, "")
+            .BoxEnabled = myParameterInfo.IsSupportBox(myDeviceInfo)
+            .IfaxEnabled = myParameterInfo.IsSupportIfax(myDeviceInfo)
+            .SipFaxEnabled = myParameterInfo.IsSupportSipFax(myDeviceInfo)
+            .IPAddressFaxEnabled = myParameterInfo.IsSupportIPAddressFax(myDeviceInfo)
+        End With
+    End Sub
+
+    ''' <summary>
     ''' 送信区分に合わせて、相手先機種の設定を有効にするか設定します
     ''' </summary>
     Private Sub mySendModeChanged(ByVal sendModeType As DataObjectV345.Device.Common.CEnumDefine.SendModeType)
         ' Only internet fax and network fax use the receiving machine's type. Every other mode,
         ' including any new one, disables it.
         Select Case sendModeType
-            Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.IfaxMode, _
-                 DataObjectV345.Device.Common.CEnumDefine.SendModeType.NetworkFaxMode
+            Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.Ifax, _
+                 DataObjectV345.Device.Common.CEnumDefine.SendModeType.IPAddressFax
                 ctlTargetModel.Enabled = True
             Case Else
                 ctlTargetModel.Enabled = False
