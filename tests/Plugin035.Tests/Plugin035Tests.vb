@@ -688,6 +688,31 @@ Public Class Plugin035Tests
     End Sub
 
     <Fact>
+    Public Sub TrackGivenAPermissionAndALimitInItsEditorIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim trackView As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
+        Dim list As ListView = Find(Of ListView)(trackView, "lstTrack")
+        list.SelectedItems.Cast(Of ListViewItem).ToList().ForEach(Sub(i) i.Selected = False)
+        list.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "Lab").Selected = True
+        ' The user lets Lab scan in black and white only and gives it a total output limit of 300.
+        Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(trackView, "btnEdit_AcsD").PerformClick(),
+                                          Sub(dialog)
+                                              Find(Of ComboBox)(Find(Of GUI.Setting.Authentication.UserControl.UCtlListSelect)(dialog, "uctlScan"), "cmbData").SelectedValue = "BlackOnly"
+                                              Dim total As Control = Find(Of GUI.Setting.Authentication.UserControl.UCtlLimitSettingAll)(dialog, "uctlLimit").Controls("ctlTotal")
+                                              Find(Of CheckBox)(total, "chkSetting_Acs").Checked = True
+                                              total.Controls.OfType(Of TextBox).Single().Text = "300"
+                                          End Sub))
+        Answering(Sub() Assert.True(view.WriteDevice()))
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        With reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Single(Function(t) t.TrackSetting.TrackName = "Lab").TrackSetting
+            Assert.Equal("BlackOnly", .FunctionLimit.EnableScan2)
+            Assert.True(.TotalPrint.IsLimitOn)
+            Assert.Equal("300", .TotalPrint.Limit)
+        End With
+    End Sub
+
+    <Fact>
     Public Sub SpeedDialsOfAnOldDeviceAreAddedToTheFreeNumbersAndWritten()
         ' The old device (stubs/OldDeviceImport): a PI3502 at 127.0.0.1 whose export holds two entries.
         Dim oldDevices As String = Path.Combine(m_Folder, "old")

@@ -3,12 +3,13 @@ Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Define.Objects.Defines.
 Namespace Define.Objects.Auth
     ''' <summary>
     ''' The definitions of a track's items that the plugin reads directly: the print limits
-    ''' (total, colour, black and white).
+    ''' (total, colour, black and white) and the box limit.
     ''' </summary>
     Public Class CTrackSetting
         Public Property TotalPrint() As New CPrintLimit
         Public Property ColorPrint() As New CPrintLimit
         Public Property BwPrint() As New CPrintLimit
+        Public Property BoxNumberLimit() As New CPrintLimit
     End Class
 
     ''' <summary>The definition of one print limit.</summary>

@@ -416,8 +416,8 @@ Public Class UCtlLimitSettingAll
         Me.ctlBw.InitControl(objDefine.BwPrint.Limit, objToolTip)
         ' Appends on every call, so InitControl must run only once per control.
         Me.LabelLimitSetting += "*:"
-        CCheckBox.InitControl(Me.chkClearCounter_Acs, objToolTip)
-        CCheckBox.InitControl(Me.chkEdit_Acs, objToolTip)
+        UserComponent.CCheckBox.InitControl(Me.chkClearCounter_Acs, objToolTip)
+        UserComponent.CCheckBox.InitControl(Me.chkEdit_Acs, objToolTip)
     End Sub
     Public Sub InitControl(ByVal objDefine As AuthDefine.CAuthUserSetting, ByRef objToolTip As ToolTip)
         '=====
@@ -427,8 +427,8 @@ Public Class UCtlLimitSettingAll
         Me.ctlColor.InitControl(objDefine.ColorPrint.Limit, objToolTip)
         Me.ctlBw.InitControl(objDefine.BwPrint.Limit, objToolTip)
         Me.LabelLimitSetting += "*:"
-        CCheckBox.InitControl(Me.chkClearCounter_Acs, objToolTip)
-        CCheckBox.InitControl(Me.chkEdit_Acs, objToolTip)
+        UserComponent.CCheckBox.InitControl(Me.chkClearCounter_Acs, objToolTip)
+        UserComponent.CCheckBox.InitControl(Me.chkEdit_Acs, objToolTip)
     End Sub
 
     Private Sub chkEdit_Acs_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkEdit_Acs.CheckedChanged

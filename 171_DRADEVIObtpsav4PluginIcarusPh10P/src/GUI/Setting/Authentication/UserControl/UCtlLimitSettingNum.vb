@@ -1,4 +1,4 @@
-' Plug-in 176 compiles this file too, with IT5PH42PLUGIN defined: V6.1.3's tracks and its own edit states.
+' Plug-ins 176 and 035 compile this file too, with IT5PH42PLUGIN or DENEBRENNEVOPH10PLUGIN defined: V6.1.3's or V7.1's tracks and their own edit states.
 Imports DRADEVIO.bt.psa.v2.Library.Combo
 #If IT5PH42PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.GUI.UserComponent
@@ -6,6 +6,12 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth
 Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Define.Objects.Defines.Parameter
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.GUI.Setting.Authentication.Parameter
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.UserComponent
+Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth
+Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Define.Objects.Defines.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.Setting.Authentication.Parameter
 #Else
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.UserComponent
 Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth

@@ -1,4 +1,4 @@
-' Plug-ins 174, 172, 037, 001, 038, 169, 176, 171 and 170 compile this file too, each with its constant defined: their device data are V6.7's, V4.0's, V4.0.1's, V4.1's, V4.2's, V3.4.5's, V6.1.3's, V6.5's and V6.2's (MfpData).
+' Plug-ins 174, 172, 037, 001, 038, 169, 176, 171, 170 and 035 compile this file too, each with its constant defined: their device data are V6.7's, V4.0's, V4.0.1's, V4.1's, V4.2's, V3.4.5's, V6.1.3's, V6.5's, V6.2's and V7.1's (MfpData).
 #If IT5PH33PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.Library
@@ -23,6 +23,9 @@ Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
 #ElseIf PELMEDOR Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV62
 Imports DRADEVIO.bt.psa.v4.Plugin.PelmeDor.Library
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.Library
 #ElseIf GSMIOPPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV345
 Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
@@ -30,8 +33,8 @@ Imports DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 #End If
-' The V6 and V7 tracks (176, 171, 170) hold more: account stop, custom patterns, function permissions.
-#Const V6FAMILY = IT5PH42PLUGIN OrElse ICARUSPH10PLUGIN OrElse PELMEDOR
+' The V6 and V7 tracks (176, 171, 170, 035) hold more: account stop, custom patterns, function permissions.
+#Const V6FAMILY = IT5PH42PLUGIN OrElse ICARUSPH10PLUGIN OrElse PELMEDOR OrElse DENEBRENNEVOPH10PLUGIN
 
 Namespace GUI.Setting.Authentication.Track
     ''' <summary>
