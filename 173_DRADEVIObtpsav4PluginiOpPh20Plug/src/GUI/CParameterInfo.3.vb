@@ -341,13 +341,13 @@ Partial Public Class CParameterInfo
             Case DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
                 Return ""
 
-            Case DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObject.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 Return Me.myEditModeString(4)
 
-            Case DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObject.Device.Common.CEnumDefine.EEditFlag.OnError
                 Return Me.myEditModeString(5)
 
-            Case DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObject.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Return Me.myEditModeString(6)
 
             ' Any flag value not listed above also gives an empty string, not an exception.
