@@ -94,8 +94,8 @@ Public Class Plugin173Tests
         Assert.Equal({"120", "45"}, view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Where(Function(u) u.AuthUserSetting.UserType = "User").Select(Function(u) u.AuthCounter.TotalCounterList.Cast(Of Parameter.CTypeCounter).First().Count))
 
         Dim abbrView As Form = ShowFunction(view, CiOpPh20PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
-        Assert.Equal({"Sales", "Support", "Accounts"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
-        Assert.Equal({"sales@example.com", "support@example.com", "accounts@example.com"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(4).Text))
+        Assert.Equal({"Sales", "Support", "Accounts"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Take(3).Select(Function(i) i.SubItems(2).Text))
+        Assert.Equal({"sales@example.com", "support@example.com", "accounts@example.com"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Take(3).Select(Function(i) i.SubItems(4).Text))
     End Sub
 
     <Fact>
@@ -130,11 +130,33 @@ Public Class Plugin173Tests
         list.Items(1).Selected = True
         Assert.Equal({"FSingleEdit"}, Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(),
                                                 Sub(dialog) Find(Of TextBox)(dialog, "txtName").Text = "Service desk"))
-        Assert.Equal({"", "Update", ""}, list.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(0).Text))
+        Assert.Equal({"", "Update", ""}, list.Items.Cast(Of ListViewItem).Take(3).Select(Function(i) i.SubItems(0).Text))
         Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
 
         Dim reopened As FDeviceView = Open(NewPlugin())
         Assert.Equal({"Sales", "Service desk", "Accounts"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
+    End Sub
+
+    <Fact>
+    Public Sub FreeSpeedDialGivenAnEmailAddressOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim abbrView As Form = ShowFunction(view, CiOpPh20PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        ' A free number (the stand-in holds 1 to 3) first asks its send mode, then the editor shows that mode's page.
+        Find(Of ListView)(abbrView, "lstAbbr").Items(3).Selected = True
+        Assert.Equal({"FSelectMode", "FSingleEdit"}, Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(),
+                                                              Sub(dialog)
+                                                                  If dialog.Name = "FSelectMode" Then
+                                                                      CType(Assert.Single(dialog.Controls.Find("rdoEmail_Acs", True)), RadioButton).Checked = True
+                                                                  Else
+                                                                      Find(Of TextBox)(dialog, "txtName").Text = "Lab mail"
+                                                                      Assert.Single(dialog.Controls.Find("txtAddress", True)).Text = "lab@example.com"
+                                                                  End If
+                                                              End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim abbrs As CAbbrCollection = Open(NewPlugin()).TargetDevice.DeviceData.Address.AbbrCollection
+        Assert.Equal({"Sales", "Support", "Accounts", "Lab mail"}, Registered(abbrs))
+        Assert.Equal("lab@example.com", abbrs(3).SendConfiguration.AddressInfo.EmailMode.ToInfo)
     End Sub
 
     <Fact>
@@ -191,7 +213,7 @@ Public Class Plugin173Tests
                                                      End Sub)
             Assert.Equal({"frmSelectDevice", "frmInputPassword", "frmSelectABURecord"}, asked)
             ' The registered entries stay; the old ones fill the first free numbers, shown as added.
-            Assert.Equal({"Sales", "Support", "Accounts", "Old office", "Old desk"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
+            Assert.Equal({"Sales", "Support", "Accounts", "Old office", "Old desk"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Take(5).Select(Function(i) i.SubItems(2).Text))
             Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
         Finally
             Environment.SetEnvironmentVariable("PSA_OLDDEVICE_DIR", Nothing)

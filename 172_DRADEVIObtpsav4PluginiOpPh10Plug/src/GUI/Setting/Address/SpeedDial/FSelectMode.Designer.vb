@@ -36,11 +36,11 @@ Partial Class FSelectMode
         Me.btnCancel = New System.Windows.Forms.Button
         Me.lnkHelp = New System.Windows.Forms.LinkLabel
         Me.grpSendMode = New System.Windows.Forms.GroupBox
-        Me.ctlSendMode = New Plugin.iOpPh10Plugin.GUI.Setting.Address.UserControl.UCtlSelectSendModeSpeedDial
+        Me.ctlSendMode = New UserControl.UCtlSelectSendModeSpeedDial
         Me.HelpProvider1 = New System.Windows.Forms.HelpProvider
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.grpTargetModel = New System.Windows.Forms.GroupBox
-        Me.ctlTargetModel = New Plugin.iOpPh10Plugin.GUI.Setting.Address.UserControl.UCtlTargetDevice
+        Me.ctlTargetModel = New UserControl.UCtlTargetDevice
         Me.grpSendMode.SuspendLayout()
         Me.grpTargetModel.SuspendLayout()
         Me.SuspendLayout()

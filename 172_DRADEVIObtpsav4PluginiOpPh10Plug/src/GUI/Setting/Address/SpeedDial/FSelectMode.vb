@@ -1,6 +1,15 @@
+' 172's speed-dial mode choice, compiled by 173 (IOPPH20PLUGIN: V3.4's data) and 174 (IT5PH33PLUGIN: V6.7's) too.
+#If IOPPH20PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV34
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting.Address
+#ElseIf IT5PH33PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV67
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph33Plugin.GUI.Setting.Address
+#Else
 Imports DRADEVIO.bt.psa.V4.DataObjectV40
 Imports DRADEVIO.bt.psa.V4.Plugin.iOpPh10Plugin.GUI.Setting.Address
 Imports DRADEVIO.bt.psa.V4.Plugin.iOpPh10Plugin.GUI.Setting.Common
+#End If
 
 Namespace GUI.Setting.Address.SpeedDial
 Public Class FSelectMode

@@ -1,3 +1,12 @@
+' 172's speed-dial send-mode choice, compiled by 173 (IOPPH20PLUGIN, V3.4) and 174 (IT5PH33PLUGIN, V6.7) too: MfpData is the device data.
+#If IOPPH20PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
+#ElseIf IT5PH33PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV67
+#Else
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
+#End If
+
 Namespace GUI.Setting.Address.UserControl
 ''' <summary>
 ''' Lets the user pick one send mode for a speed-dial entry. The designer starts with rdoFax_Acs
@@ -18,7 +27,7 @@ Public Class UCtlSelectSendModeSpeedDial
     ''' <summary>
     ''' Handlers receive the newly selected mode, not the one that was left.
     ''' </summary>
-    Public Delegate Sub SendModeEventHandler(ByVal sendModeType As DataObjectV40.Device.Common.CEnumDefine.SendModeType)
+    Public Delegate Sub SendModeEventHandler(ByVal sendModeType As MfpData.Device.Common.CEnumDefine.SendModeType)
 
     Public Event SendModeChanged As SendModeEventHandler
 
@@ -26,7 +35,7 @@ Public Class UCtlSelectSendModeSpeedDial
     ''' CheckedChanged fires on both the button being cleared and the one being checked. Only the
     ''' checked side raises SendModeChanged, so each switch gives exactly one event.
     ''' </summary>
-    Private Sub DoCheckChangedEvent(ByVal blnChecked As Boolean, ByVal objSendModeType As DataObjectV40.Device.Common.CEnumDefine.SendModeType)
+    Private Sub DoCheckChangedEvent(ByVal blnChecked As Boolean, ByVal objSendModeType As MfpData.Device.Common.CEnumDefine.SendModeType)
         If blnChecked Then
             RaiseEvent SendModeChanged(objSendModeType)
         End If
@@ -110,7 +119,7 @@ Public Class UCtlSelectSendModeSpeedDial
     End Sub
 
     Private Sub rdoBox_Acs_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoBox_Acs.CheckedChanged
-        DoCheckChangedEvent(rdoBox_Acs.Checked, DataObjectV40.Device.Common.CEnumDefine.SendModeType.Box)
+        DoCheckChangedEvent(rdoBox_Acs.Checked, MfpData.Device.Common.CEnumDefine.SendModeType.Box)
     End Sub
 
     Private Sub rdoBoxFax_Acs_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoBoxFax_Acs.CheckedChanged
@@ -118,36 +127,36 @@ Public Class UCtlSelectSendModeSpeedDial
 
     Private Sub rdoEmail_Acs_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoEmail_Acs.CheckedChanged
 
-        DoCheckChangedEvent(rdoEmail_Acs.Checked, DataObjectV40.Device.Common.CEnumDefine.SendModeType.Email)
+        DoCheckChangedEvent(rdoEmail_Acs.Checked, MfpData.Device.Common.CEnumDefine.SendModeType.Email)
 
     End Sub
 
     Private Sub rdoFax_Acs_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoFax_Acs.CheckedChanged
-        DoCheckChangedEvent(rdoFax_Acs.Checked, DataObjectV40.Device.Common.CEnumDefine.SendModeType.Fax)
+        DoCheckChangedEvent(rdoFax_Acs.Checked, MfpData.Device.Common.CEnumDefine.SendModeType.Fax)
     End Sub
 
     Private Sub rdoFtp_Acs_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoFtp_Acs.CheckedChanged
-        DoCheckChangedEvent(rdoFtp_Acs.Checked, DataObjectV40.Device.Common.CEnumDefine.SendModeType.Ftp)
+        DoCheckChangedEvent(rdoFtp_Acs.Checked, MfpData.Device.Common.CEnumDefine.SendModeType.Ftp)
     End Sub
 
     Private Sub rdoIfax_Acs_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoIfax_Acs.CheckedChanged
-        DoCheckChangedEvent(rdoIfax_Acs.Checked, DataObjectV40.Device.Common.CEnumDefine.SendModeType.Ifax)
+        DoCheckChangedEvent(rdoIfax_Acs.Checked, MfpData.Device.Common.CEnumDefine.SendModeType.Ifax)
     End Sub
 
     Private Sub rdoIPAddressFax_Acs_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoIPAddressFax_Acs.CheckedChanged
-        DoCheckChangedEvent(rdoIPAddressFax_Acs.Checked, DataObjectV40.Device.Common.CEnumDefine.SendModeType.IPAddressFax)
+        DoCheckChangedEvent(rdoIPAddressFax_Acs.Checked, MfpData.Device.Common.CEnumDefine.SendModeType.IPAddressFax)
     End Sub
 
     Private Sub rdoSipFax_Acs_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoSipFax_Acs.CheckedChanged
-        DoCheckChangedEvent(rdoSipFax_Acs.Checked, DataObjectV40.Device.Common.CEnumDefine.SendModeType.SipFax)
+        DoCheckChangedEvent(rdoSipFax_Acs.Checked, MfpData.Device.Common.CEnumDefine.SendModeType.SipFax)
     End Sub
 
     Private Sub rdoSmb_Acs_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoSmb_Acs.CheckedChanged
-        DoCheckChangedEvent(rdoSmb_Acs.Checked, DataObjectV40.Device.Common.CEnumDefine.SendModeType.Smb)
+        DoCheckChangedEvent(rdoSmb_Acs.Checked, MfpData.Device.Common.CEnumDefine.SendModeType.Smb)
     End Sub
 
     Private Sub rdoWebDav_Acs_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoWebDav_Acs.CheckedChanged
-        DoCheckChangedEvent(rdoWebDav_Acs.Checked, DataObjectV40.Device.Common.CEnumDefine.SendModeType.WebDav)
+        DoCheckChangedEvent(rdoWebDav_Acs.Checked, MfpData.Device.Common.CEnumDefine.SendModeType.WebDav)
     End Sub
 
     ''' <summary>
