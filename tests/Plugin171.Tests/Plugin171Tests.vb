@@ -327,6 +327,24 @@ Public Class Plugin171Tests
     End Sub
 
     <Fact>
+    Public Sub TrackRenamedInItsEditorIsWrittenOverItself()
+        RestartDevice(Sub(data)
+                          data.SelectSingleNode("//AuthSetting/TrackMode/*[local-name()='TrackType']").InnerText = "AccountPassword"
+                          data.SelectSingleNode("/Device/Items").AppendChild(data.CreateElement("TrackCounter"))
+                      End Sub)
+        ' The tracks page marks the edited track Modified: the write sends it over itself, under its ID.
+        Dim view As FDeviceView = Open(NewPlugin(everyFunction:=True))
+        Dim trackView As Form = ShowFunction(view, CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
+        Find(Of ListView)(trackView, "lstTrack").Items(0).Selected = True
+        Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(trackView, "btnEdit_AcsD").PerformClick(),
+                                          Sub(dialog) Find(Of TextBox)(dialog, "txtTrackName").Text = "Front office"))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim tracks = Open(NewPlugin()).TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo)
+        Assert.Equal({"1 Front office", "2 Lab"}, tracks.Select(Function(t) t.TrackSetting.TrackID & " " & t.TrackSetting.TrackName))
+    End Sub
+
+    <Fact>
     Public Sub AuthServerEditedOnItsPageIsWrittenAndReadBack()
         ' SdkLibV65 writes the auth settings where the users are loaded too, as the program loads them.
         Dim view As FDeviceView = Open(NewPlugin(everyFunction:=True))

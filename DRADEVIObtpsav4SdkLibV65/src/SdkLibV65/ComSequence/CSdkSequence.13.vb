@@ -455,10 +455,10 @@ Namespace SdkLibV65.ComSequence
 				' registered on the device.
 				For i = 0 To _TrackInfoCollection.Count - 1
 					_TrackInfo = _TrackInfoCollection.Item(i)
-					' Only entries flagged EditFlag_New are sent; others are skipped silently. The
+					' Only entries flagged Modified are sent; others are skipped silently. The
 					' progress count (i + 1 of the full total) can therefore jump, e.g. 1/5 then
 					' 4/5.
-					If _TrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
+					If _TrackInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
 						RaiseEvent NowExcutingStatus(NowExcutingStatusMessage & (i + 1) & Allnum)
 						strBody = CMessageUtility.GetTrackSettingMessage(_TrackInfo.TrackSetting, Me.m_MessageNamespace)
 						'Init xml body

@@ -39,7 +39,7 @@ Namespace SdkLibV65.ComSequence
         ''' </remarks>
         Public Function WriteTrackSettingForAppend(ByVal _TrackInfoCollection As CTrackInfoCollection) As Boolean
 
-            ' Sends one AppReqSetTrackSetting per item whose EditFlag is Update and stops at the
+            ' Sends one AppReqSetTrackSetting per item whose EditFlag is Appended and stops at the
             ' first item the device does not acknowledge. Items written before that stay written
             ' on the device.
             Dim sendAPI As String
@@ -79,7 +79,7 @@ Namespace SdkLibV65.ComSequence
             Dim loopTrackInfo As CTrackInfo
 
             Dim strLabel As String = CResourceUtility.GetResourceMessage("SetTrackSettingAppendMsg")
-            ' The total is the full collection count, but only Update items raise progress. With
+            ' The total is the full collection count, but only Appended items raise progress. With
             ' 10 items where only items 2 and 7 are edited, the caller sees "…2/10" and then
             ' "…7/10".
             Dim strResource As String = "/" & CStr(_TrackInfoCollection.Count)
@@ -92,7 +92,7 @@ Namespace SdkLibV65.ComSequence
                     loopTrackInfo = _TrackInfoCollection.Item(iLoop)
 
                     ''編集したトラックのみ書き込む
-                    If (loopTrackInfo.EditFlag = CEnumDefine.EEditFlag.Modified) Then
+                    If (loopTrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended) Then
 
                         RaiseEvent NowExcutingStatus(strLabel & CStr(iLoop + 1) & strResource)
 
@@ -167,7 +167,7 @@ Namespace SdkLibV65.ComSequence
 
                 Next
 
-                ' Also True when no item had the Update flag, because then nothing was sent.
+                ' Also True when no item had the Appended flag, because then nothing was sent.
                 Return True
 
             Catch ex As Exception
