@@ -146,8 +146,8 @@ Public Class Plugin038Tests
         Assert.Contains("Office", view.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Select(Function(t) t.TrackSetting.TrackName))
 
         Dim abbrView As Form = ShowFunction(view, CGartaLiaTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
-        Assert.Equal({"Sales", "Support", "Accounts"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
-        Assert.Equal({"sales@example.com", "support@example.com", "accounts@example.com"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(4).Text))
+        Assert.Equal({"Sales", "Support", "Accounts"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Take(3).Select(Function(i) i.SubItems(2).Text))
+        Assert.Equal({"sales@example.com", "support@example.com", "accounts@example.com"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Take(3).Select(Function(i) i.SubItems(4).Text))
         ' Nothing is edited yet: no node is marked as changed and Write is not offered.
         Assert.DoesNotContain(Flatten(Find(Of TreeView)(view, "tvwFunction").Nodes), Function(n) n.Text.Contains("("))
         Assert.False(Find(Of Button)(view, "btnWrite_AcsD").Enabled)
@@ -196,11 +196,34 @@ Public Class Plugin038Tests
         list.Items(1).Selected = True
         Assert.Equal({"FSingleEdit"}, Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(),
                                                 Sub(dialog) Find(Of TextBox)(dialog, "txtName").Text = "Service desk"))
-        Assert.Equal({"Registered", "Update", "Registered"}, list.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(0).Text))
+        Assert.Equal({"Registered", "Update", "Registered"}, list.Items.Cast(Of ListViewItem).Take(3).Select(Function(i) i.SubItems(0).Text))
         Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
 
         Dim reopened As FDeviceView = Open(NewPlugin())
         Assert.Equal({"Sales", "Service desk", "Accounts"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
+    End Sub
+
+    <Fact>
+    Public Sub FreeSpeedDialGivenAnEmailAddressOnThePageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim abbrView As Form = ShowFunction(view, CGartaLiaTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        ' The first free number (the stand-in holds 1 to 3) asks its send mode, then the editor shows
+        ' the e-mail page, where the user names the entry and types its address.
+        Find(Of ListView)(abbrView, "lstAbbr").Items(3).Selected = True
+        Assert.Equal({"FSelectMode", "FSingleEdit"}, Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(),
+                                                              Sub(dialog)
+                                                                  If dialog.Name = "FSelectMode" Then
+                                                                      Find(Of RadioButton)(dialog, "rdoEmail_Acs").Checked = True
+                                                                  Else
+                                                                      Find(Of TextBox)(dialog, "txtName").Text = "Lab mail"
+                                                                      Find(Of GUI.UserComponent.PsaInputText)(Find(Of GUI.Setting.Address.UserControl.UCtlEmail)(dialog, "ctlEmail"), "txtAddress").Text = "lab@example.com"
+                                                                  End If
+                                                              End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim abbrs As CAbbrCollection = Open(NewPlugin()).TargetDevice.DeviceData.Address.AbbrCollection
+        Assert.Equal({"Sales", "Support", "Accounts", "Lab mail"}, Registered(abbrs))
+        Assert.Equal("lab@example.com", abbrs(3).SendConfiguration.AddressInfo.EmailMode.ToInfo)
     End Sub
 
     ''' <summary>Clicks a menu item of the window (its name is the tail of its text's resource key).</summary>
@@ -484,7 +507,7 @@ Public Class Plugin038Tests
                                                      End Sub)
             Assert.Equal({"frmSelectDevice", "frmInputPassword", "frmSelectABURecord"}, asked)
             ' The registered entries stay; the old ones fill the first free numbers, shown as added.
-            Assert.Equal({"Sales", "Support", "Accounts", "Old office", "Old desk"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
+            Assert.Equal({"Sales", "Support", "Accounts", "Old office", "Old desk"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Take(5).Select(Function(i) i.SubItems(2).Text))
             Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
         Finally
             Environment.SetEnvironmentVariable("PSA_OLDDEVICE_DIR", Nothing)

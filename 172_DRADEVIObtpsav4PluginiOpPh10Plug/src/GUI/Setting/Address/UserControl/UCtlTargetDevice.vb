@@ -6,6 +6,8 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.Address.Parameter
 #ElseIf IT5PH33PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.Parameter
+#ElseIf GARTALIA Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter
 #Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.Parameter
 #End If
