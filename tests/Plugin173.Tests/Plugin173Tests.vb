@@ -330,10 +330,10 @@ Public Class Plugin173Tests
         Dim userView As Form = ShowFunction(view, CiOpPh20PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
         Dim users As ListView = Find(Of ListView)(userView, "lstUser")
         users.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "bob").Selected = True
-        ' The user gives bob a mail address and the track Office, and clicks Copy in the permitted functions.
+        ' The user types bob a mail address longer than the editor's designer allows (19), gives him the track Office, and clicks Copy in the permitted functions.
         Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(userView, "btnEdit_AcsD").PerformClick(),
                                           Sub(dialog)
-                                              Find(Of GUI.Setting.Authentication.UserControl.UCtlInputText)(dialog, "uctlMailAddress").Controls("txtData").Text = "bob@example.com"
+                                              TypeText(Find(Of GUI.Setting.Authentication.UserControl.UCtlInputText)(dialog, "uctlMailAddress").Controls("txtData").Controls("txtData"), "bob.builder@example.com")
                                               Find(Of ComboBox)(Find(Of GUI.Setting.Authentication.UserControl.UCtlListSelect)(dialog, "uctlTrack"), "cmbData").SelectedValue = "Office"
                                               Dim functions As CheckedListBox = Find(Of CheckedListBox)(dialog, "clbList")
                                               functions.SelectedIndex = 2
@@ -343,7 +343,7 @@ Public Class Plugin173Tests
 
         Dim reopened As FDeviceView = Open(NewPlugin())
         With reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Single(Function(u) u.AuthUserSetting.UserName = "bob").AuthUserSetting
-            Assert.Equal("bob@example.com", .Address)
+            Assert.Equal("bob.builder@example.com", .Address)
             Assert.Equal("Office", .TrackName)
             Assert.Equal(Not copy, .FunctionLimit.IsEnableCopy)
             Assert.Equal("bob-pass", .Password)

@@ -13,6 +13,15 @@ Public Module PluginDriver
         Next
     End Sub
 
+    ''' <summary>Types the text into the box key by key, as the keyboard hands each character to its window.</summary>
+    Public Sub TypeText(ByVal box As Control, ByVal typed As String)
+        Dim windowProc As Reflection.MethodInfo = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Const WM_CHAR As Integer = &H102
+        For Each ch As Char In typed
+            windowProc.Invoke(box, New Object() {Message.Create(box.Handle, WM_CHAR, New IntPtr(AscW(ch)), IntPtr.Zero)})
+        Next
+    End Sub
+
     ''' <summary>
     ''' Runs the action while a timer answers the modal dialog on top (the last one opened): answer(form)
     ''' fills it in, then its default button is pressed. Returns the names of the dialogs answered.

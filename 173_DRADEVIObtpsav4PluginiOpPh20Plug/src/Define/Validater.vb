@@ -23,6 +23,10 @@ Namespace Define
         ''' <summary>The definitions of a program key's own items.</summary>
         Public Shared ReadOnly Property DefAddress_ProgramKey() As New Objects.Address.CProgramKey
 
+        ''' <summary>The definitions of a track's and of a user's items (the editors' text boxes).</summary>
+        Public Shared ReadOnly Property DefAuth_TrackSetting() As New Objects.Auth.CTrackSetting
+        Public Shared ReadOnly Property DefAuth_AuthUserSetting() As New Objects.Auth.CAuthUserSetting
+
         ''' <summary>The kind of the last error.</summary>
         Public Shared Property ErrorStatus() As Constant.Fixed.ERR_STATUS
 

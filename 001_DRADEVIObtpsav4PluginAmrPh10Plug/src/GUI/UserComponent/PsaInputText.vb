@@ -55,6 +55,9 @@ Namespace GUI.UserComponent
             Dim intMax As Integer
             If objDefine IsNot Nothing AndAlso Integer.TryParse(objDefine.MaxLength, intMax) AndAlso intMax > 0 Then
                 Me.MaxLength = intMax
+            Else
+                ' No definition read: no limit of the box's own (the designer's length is a placeholder).
+                Me.MaxLength = 32767
             End If
             If enmType = ControlType.ieMultiLine Then Me.Multiline = True
             If enmType = ControlType.Necessary AndAlso objLabelNecessary IsNot Nothing AndAlso objTitle IsNot Nothing Then

@@ -48,6 +48,9 @@ Namespace GUI.UserComponent
                                ByVal titleLabel As Label, ByVal necessaryLabel As Label, ByVal toolTip As ToolTip)
             If defineItem IsNot Nothing AndAlso IsNumeric(defineItem.MaxLength) Then
                 Me.MaxLength = CInt(defineItem.MaxLength)
+            Else
+                ' No definition read: no limit of the box's own (the designer's length is a placeholder).
+                Me.MaxLength = 32767
             End If
             If type = ControlType.ieMultiLine Then
                 Me.Multiline = True

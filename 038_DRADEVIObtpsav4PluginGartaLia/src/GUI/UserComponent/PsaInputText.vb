@@ -105,11 +105,14 @@ Namespace GUI.UserComponent
         End Property
 
         ''' <summary>
-        ''' Takes the item's definition: its maximum length, when the definitions give one.
+        ''' Takes the item's definition: its maximum length, when the definitions give one; else the
+        ''' box has no limit of its own (a designer's length is a placeholder, as 32767 is elsewhere).
         ''' </summary>
         Public Sub InitControl(ByVal objDefine As CDefineItem, ByVal enmType As ControlType, ByVal lblTitle As Label, ByVal lblNecessary As Label, ByVal objToolTip As ToolTip)
             If objDefine IsNot Nothing AndAlso IsNumeric(objDefine.MaxLength) Then
                 txtData.MaxLength = CInt(objDefine.MaxLength)
+            Else
+                txtData.MaxLength = 32767
             End If
         End Sub
 

@@ -87,6 +87,9 @@ Namespace GUI.UserComponent
         Public Sub InitControl(ByVal objDefine As CDefineItem, ByVal enmType As ControlType, ByVal lblTitle As Label, ByVal lblNecessary As Label, ByVal objToolTip As ToolTip)
             If objDefine IsNot Nothing AndAlso IsNumeric(objDefine.MaxLength) Then
                 txtData.MaxLength = CInt(objDefine.MaxLength)
+            Else
+                ' No definition read: no limit of the box's own (the designer's length is a placeholder).
+                txtData.MaxLength = 32767
             End If
         End Sub
 

@@ -141,6 +141,9 @@ Namespace GUI.Setting.Authentication.Track
 #End If
             uctlPassword.LabelTitle = GetText("lblPassword")
             uctlTrackInfo.LabelTitle = GetText("lblTrackInfo")
+            ' The boxes take the lengths of the plug-in's definitions of the items, not the designer's placeholder.
+            uctlPassword.InitControl(Define.Validater.DefAuth_TrackSetting.TrackPassword, GUI.UserComponent.PsaInputText.ControlType.Text, Nothing, ToolTip1)
+            uctlTrackInfo.InitControl(Define.Validater.DefAuth_TrackSetting.TrackInfo, GUI.UserComponent.PsaInputText.ControlType.Text, Nothing, ToolTip1)
             uctlPassword.LabelSupplement = ""
             uctlTrackInfo.LabelSupplement = ""
         End Sub

@@ -106,6 +106,11 @@ Namespace GUI.Setting.Authentication.User
             uctlPassword.LabelTitle = CResource.GetResource("GUI.Setting.Authentication.User.FEdit.lblPassword", "", "")
             uctlMailAddress.LabelTitle = CResource.GetResource("GUI.Setting.Authentication.User.FEdit.lblMailAddress", "", "")
             uctlTrack.LabelTitle = CResource.GetResource("GUI.Setting.Authentication.User.FEdit.lblTrack", "", "")
+            ' The boxes take the lengths of the plug-in's definitions of the items, not the designer's placeholder.
+            uctlPassword.InitControl(Define.Validater.DefAuth_AuthUserSetting.Password, GUI.UserComponent.PsaInputText.ControlType.Text, Nothing, ToolTip1)
+            uctlMailAddress.InitControl(Define.Validater.DefAuth_AuthUserSetting.Address, GUI.UserComponent.PsaInputText.ControlType.Text, Nothing, ToolTip1)
+            uctlPassword.LabelSupplement = ""
+            uctlMailAddress.LabelSupplement = ""
         End Sub
 
         Public Property EditUserInfo() As MfpData.Device.UserAuth.CUserInfo
