@@ -332,6 +332,11 @@ Public Class DeviceState
                     End If
                     group.AppendChild(copy)
                 Else
+                    ' A user's unchanged password is not sent again (the SdkLibs leave it out): the device keeps it.
+                    Dim password As XmlNode = existing.SelectSingleNode("*[local-name()='Password']")
+                    If password IsNot Nothing AndAlso copy.SelectSingleNode("*[local-name()='Password']") Is Nothing Then
+                        copy.InsertAfter(password.CloneNode(True), copy.SelectSingleNode("*[local-name()='UserName']"))
+                    End If
                     group.ReplaceChild(copy, existing)
                 End If
             Next
