@@ -164,8 +164,8 @@ Public Class Plugin176Tests
 
         Assert.Equal({"Sales", "Support", "Accounts"}, Registered(view.TargetDevice.DeviceData.Address.AbbrCollection))
         Dim abbrView As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
-        Assert.Equal({"Sales", "Support", "Accounts"}, Column(Find(Of ListView)(abbrView, "lstAbbr"), 2))
-        Assert.Equal({"sales@example.com", "support@example.com", "accounts@example.com"}, Column(Find(Of ListView)(abbrView, "lstAbbr"), 4))
+        Assert.Equal({"Sales", "Support", "Accounts"}, Column(Find(Of ListView)(abbrView, "lstAbbr"), 2).Take(3))
+        Assert.Equal({"sales@example.com", "support@example.com", "accounts@example.com"}, Column(Find(Of ListView)(abbrView, "lstAbbr"), 4).Take(3))
         Dim userView As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
         Assert.Contains("alice", Column(Find(Of ListView)(userView, "lstUser"), 1))
         Assert.Contains("bob", Column(Find(Of ListView)(userView, "lstUser"), 1))
@@ -225,7 +225,7 @@ Public Class Plugin176Tests
         Dim abbrView As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
         Find(Of ListView)(abbrView, "lstAbbr").Items(1).Selected = True
         Find(Of Button)(abbrView, "btnDelete_Acs").PerformClick()
-        Assert.Equal({"Sales", "Accounts"}, Column(Find(Of ListView)(abbrView, "lstAbbr"), 2))
+        Assert.Equal({"Sales", "Accounts"}, Column(Find(Of ListView)(abbrView, "lstAbbr"), 2).Take(2))
         Assert.True(Find(Of Button)(view, "btnWrite_AcsD").Enabled)
         Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
 
@@ -244,6 +244,28 @@ Public Class Plugin176Tests
 
         Dim reopened As FDeviceView = Open(NewPlugin())
         Assert.Equal({"Sales", "Service desk", "Accounts"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
+    End Sub
+
+    <Fact>
+    Public Sub FreeSpeedDialGivenAnEmailAddressOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim abbrView As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        ' A free number (the stand-in holds 1 to 3) first asks its send mode, then the editor shows that mode's page.
+        Find(Of ListView)(abbrView, "lstAbbr").Items(3).Selected = True
+        Assert.Equal({"FSelectMode", "FSingleEdit"}, Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(),
+                                                              Sub(dialog)
+                                                                  If dialog.Name = "FSelectMode" Then
+                                                                      CType(Assert.Single(dialog.Controls.Find("rdoEmail_Acs", True)), RadioButton).Checked = True
+                                                                  Else
+                                                                      Find(Of TextBox)(dialog, "txtName").Text = "Lab mail"
+                                                                      Assert.Single(dialog.Controls.Find("txtAddress", True)).Text = "lab@example.com"
+                                                                  End If
+                                                              End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim abbrs As CAbbrCollection = Open(NewPlugin()).TargetDevice.DeviceData.Address.AbbrCollection
+        Assert.Equal({"Sales", "Support", "Accounts", "Lab mail"}, Registered(abbrs))
+        Assert.Equal("lab@example.com", abbrs(3).SendConfiguration.AddressInfo.EmailMode.ToInfo)
     End Sub
 
     <Fact>

@@ -59,12 +59,8 @@ Namespace GUI.MdiChild.AddressSetting
             lstAbbr.Items.Clear()
             For i As Integer = 0 To AbbrCollection.Count - 1
                 Dim objAbbr As MfpData.Device.Address.CAbbr = AbbrCollection(i)
-#If IT5PH42PLUGIN Then
-                If objAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered OrElse objAbbr.EditFlag = CEnumDefine.EEditFlag.Deleted Then Continue For
-#Else
-                ' 169 lists its free numbers too: Edit asks a free one's send mode first.
+                ' Free numbers are listed too: Edit asks a free one's send mode first.
                 If objAbbr.EditFlag = CEnumDefine.EEditFlag.Deleted Then Continue For
-#End If
                 Dim item As New ListViewItem(m_ParameterInfo.GetStatusMessage(objAbbr.EditFlag)) With {.Tag = i}
                 item.SubItems.Add(objAbbr.AbbrNo)
                 item.SubItems.Add(objAbbr.Name)
@@ -98,14 +94,12 @@ Namespace GUI.MdiChild.AddressSetting
             If lstAbbr.SelectedItems.Count <> 1 Then Return
             Dim intIndex As Integer = CInt(lstAbbr.SelectedItems(0).Tag)
             Dim objAbbr As MfpData.Device.Address.CAbbr = AbbrCollection(intIndex).Copy()
-#If Not IT5PH42PLUGIN Then
             If objAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
                 Using objSelect As New Setting.Address.SpeedDial.FSelectMode(m_ParameterInfo, m_DeviceInfo)
                     objSelect.EditAbbr = objAbbr
                     If objSelect.ShowDialog() <> DialogResult.OK Then Return
                 End Using
             End If
-#End If
             Using objEdit As New Setting.Address.SpeedDial.FSingleEdit(m_ParameterInfo, m_DeviceInfo)
                 objEdit.EditAbbr = objAbbr
                 If objEdit.ShowDialog() = DialogResult.OK Then

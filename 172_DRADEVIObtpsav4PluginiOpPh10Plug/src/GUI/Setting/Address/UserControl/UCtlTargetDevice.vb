@@ -8,6 +8,8 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV41.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.Parameter
 #ElseIf GARTALIA Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter
+#ElseIf IT5PH42PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.Address.Parameter
 #Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.Parameter
 #End If
