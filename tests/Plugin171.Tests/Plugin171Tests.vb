@@ -104,8 +104,8 @@ Public Class Plugin171Tests
         Assert.Equal({"alice", "bob"}, view.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName))
 
         Dim abbrView As Form = ShowFunction(view, CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
-        Assert.Equal({"Sales", "Support", "Accounts"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
-        Assert.Equal({"sales@example.com", "support@example.com", "accounts@example.com"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(4).Text))
+        Assert.Equal({"Sales", "Support", "Accounts"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Take(3).Select(Function(i) i.SubItems(2).Text))
+        Assert.Equal({"sales@example.com", "support@example.com", "accounts@example.com"}, Find(Of ListView)(abbrView, "lstAbbr").Items.Cast(Of ListViewItem).Take(3).Select(Function(i) i.SubItems(4).Text))
         ' The users', tracks' and device's pages open on the loaded data.
         ShowFunction(view, CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
         ShowFunction(view, CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
@@ -134,6 +134,28 @@ Public Class Plugin171Tests
 
         Dim reopened As FDeviceView = Open(NewPlugin())
         Assert.Equal({"Sales", "Service desk", "Accounts"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
+    End Sub
+
+    <Fact>
+    Public Sub FreeSpeedDialGivenAnEmailAddressOnItsPageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim abbrView As Form = ShowFunction(view, CIcarusPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        ' A free number (the stand-in holds 1 to 3) first asks its send mode, then the editor shows that mode's page.
+        Find(Of ListView)(abbrView, "lstAbbr").Items(3).Selected = True
+        Assert.Equal({"FSelectMode", "FSingleEdit"}, Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(),
+                                                              Sub(dialog)
+                                                                  If dialog.Name = "FSelectMode" Then
+                                                                      Find(Of RadioButton)(dialog, "rdoEmail_Acs").Checked = True
+                                                                  Else
+                                                                      Find(Of TextBox)(dialog, "txtName").Text = "Lab mail"
+                                                                      Find(Of GUI.UserComponent.PsaInputText)(Find(Of GUI.Setting.Address.UserControl.UCtlEmail)(dialog, "ctlEmail"), "txtAddress").Text = "lab@example.com"
+                                                                  End If
+                                                              End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim abbrs As CAbbrCollection = Open(NewPlugin()).TargetDevice.DeviceData.Address.AbbrCollection
+        Assert.Equal({"Sales", "Support", "Accounts", "Lab mail"}, Registered(abbrs))
+        Assert.Equal("lab@example.com", abbrs(3).SendConfiguration.AddressInfo.EmailMode.ToInfo)
     End Sub
 
     <Fact>

@@ -1,4 +1,4 @@
-' Plug-ins 169, 173, 038 and 176 compile this file too.
+' Plug-ins 169, 173, 038, 176 and 171 compile this file too.
 Namespace GUI.UserComponent
     ''' <summary>
     ''' A radio button of the plugin's own controls (UCtl*), which set their texts themselves:

@@ -4,8 +4,8 @@ Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.Library
 
 Namespace GUI.MdiChild.AddressSetting
     ''' <summary>
-    ''' The speed-dial list of the address book: one row per registered entry; Edit opens the
-    ''' speed-dial editor, Delete marks the selected entries deleted.
+    ''' The speed-dial list of the address book: one row per number, free ones too; Edit opens the
+    ''' speed-dial editor (on a free number after its send mode is chosen), Delete marks the selected entries deleted.
     ''' </summary>
     Public Class MfpAbbrSetting
         Inherits AbstractMfpView
@@ -45,7 +45,7 @@ Namespace GUI.MdiChild.AddressSetting
             lstAbbr.Items.Clear()
             For i As Integer = 0 To AbbrCollection.Count - 1
                 Dim objAbbr As DataObjectV65.Device.Address.CAbbr = AbbrCollection(i)
-                If objAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered OrElse objAbbr.EditFlag = CEnumDefine.EEditFlag.Deleted Then Continue For
+                If objAbbr.EditFlag = CEnumDefine.EEditFlag.Deleted Then Continue For
                 Dim item As New ListViewItem(m_ParameterInfo.GetStatusMessage(objAbbr.EditFlag)) With {.Tag = i}
                 item.SubItems.Add(objAbbr.AbbrNo)
                 item.SubItems.Add(objAbbr.Name)
@@ -78,10 +78,18 @@ Namespace GUI.MdiChild.AddressSetting
         Private Sub btnEdit_AcsD_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnEdit_AcsD.Click, lstAbbr.DoubleClick
             If lstAbbr.SelectedItems.Count <> 1 Then Return
             Dim intIndex As Integer = CInt(lstAbbr.SelectedItems(0).Tag)
+            Dim objAbbr As DataObjectV65.Device.Address.CAbbr = AbbrCollection(intIndex).Copy()
+            If objAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
+                Using objSelectMode As New Setting.Address.SpeedDial.FSelectMode(m_ParameterInfo, m_DeviceInfo)
+                    objSelectMode.EditAbbr = objAbbr
+                    If objSelectMode.ShowDialog() <> DialogResult.OK Then Return
+                End Using
+            End If
             Using objEdit As New Setting.Address.SpeedDial.FSingleEdit(m_ParameterInfo, m_DeviceInfo)
-                objEdit.EditAbbr = AbbrCollection(intIndex).Copy()
+                objEdit.EditAbbr = objAbbr
                 If objEdit.ShowDialog() = DialogResult.OK Then
                     If objEdit.EditAbbr.EditFlag = CEnumDefine.EEditFlag.Registered Then objEdit.EditAbbr.EditFlag = CEnumDefine.EEditFlag.Modified
+                    If objEdit.EditAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then objEdit.EditAbbr.EditFlag = CEnumDefine.EEditFlag.Appended
                     AbbrCollection(intIndex) = objEdit.EditAbbr
                     DispListView()
                     m_ParameterInfo.UpdateTree(m_DeviceInfo)

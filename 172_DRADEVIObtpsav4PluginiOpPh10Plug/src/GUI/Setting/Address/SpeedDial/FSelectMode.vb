@@ -1,4 +1,4 @@
-' 172's speed-dial mode choice, compiled by 173 (IOPPH20PLUGIN: V3.4's data), 174 (IT5PH33PLUGIN: V6.7's), 038 (GARTALIA: V4.2's) and 176 (IT5PH42PLUGIN: V6.1.3's) too.
+' 172's speed-dial mode choice, compiled by 173 (IOPPH20PLUGIN: V3.4's data), 174 (IT5PH33PLUGIN: V6.7's), 038 (GARTALIA: V4.2's), 176 (IT5PH42PLUGIN: V6.1.3's) and 171 (ICARUSPH10PLUGIN: V6.5's) too.
 #If IOPPH20PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting.Address
@@ -11,6 +11,9 @@ Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.Setting.Address
 #ElseIf IT5PH42PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV613
 Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.GUI.Setting.Address
+#ElseIf ICARUSPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV65
+Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.Setting.Address
 #Else
 Imports DRADEVIO.bt.psa.V4.DataObjectV40
 Imports DRADEVIO.bt.psa.V4.Plugin.iOpPh10Plugin.GUI.Setting.Address
