@@ -385,4 +385,35 @@ Public Class Plugin171Tests
         Assert.Equal({"ldap2", "ldap2.psa.test"}, {server.ServerName, server.LdapServerInfo.ServerAddress})
     End Sub
 
+    <Fact>
+    Public Sub EveryServerTypeOfferedForAFreeSlotOpensItsEditor()
+        Dim view As FDeviceView = Open(NewPlugin(everyFunction:=True))
+        Dim serverView As Form = ShowFunction(view, CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthModeServerType, "MfpServerSetting")
+        Dim rows As ListView = Find(Of ListView)(serverView, "lstTitle")
+        Dim offered As New List(Of String)
+        Dim opened As New List(Of String)
+        Dim count As Integer = 1
+        Do While offered.Count < count
+            ' The slot freed (deleted), Edit asks its type first, then opens that type's editor.
+            rows.SelectedItems.Clear()
+            rows.Items(0).Selected = True
+            Answering(Sub() Find(Of Button)(serverView, "btnDelete_Acs").PerformClick())
+            opened.AddRange(Answering(Sub() Find(Of Button)(serverView, "btnEdit_AcsD").PerformClick(),
+                                      Sub(dialog)
+                                          If dialog.Name = "FSelectMode" Then
+                                              Dim choice As ComboBox = dialog.Controls.OfType(Of ComboBox).Single()
+                                              count = choice.Items.Count
+                                              choice.SelectedIndex = offered.Count
+                                              offered.Add(CStr(choice.SelectedItem))
+                                          Else
+                                              For Each box As TextBox In dialog.Controls.OfType(Of TextBox)()
+                                                  box.Text = If(box.Name = "txtPortNo", "389", "psa")
+                                              Next
+                                          End If
+                                      End Sub).Where(Function(n) n.StartsWith("FEdit")))
+        Loop
+        Assert.Equal({"ActiveDirectory", "Ntlm", "Ntlmv2", "Ldap"}, offered)
+        Assert.Equal({"FEditActiveDirectory", "FEditNTLMv1", "FEditNTLMv2", "FEditLDAP"}, opened)
+    End Sub
+
 End Class

@@ -26,7 +26,12 @@ Namespace GUI.Setting.Authentication.AuthServer
         Private cmbType As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Left = 12, .Top = 12, .Width = 260}
 
         Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DeviceInfo)
+#If ICARUSPH10PLUGIN Then
+            ' V6.5's page opens no NDS editor: the types it opens.
+            cmbType.Items.AddRange(New Object() {"ActiveDirectory", "Ntlm", "Ntlmv2", "Ldap"})
+#Else
             cmbType.Items.AddRange(New Object() {"ActiveDirectory", "Ntlm", "Ntlmv2", "Nds", "Ldap", "NdsOverTcpIp"})
+#End If
             cmbType.SelectedIndex = 0
             ' The list keeps the types as the data names them and shows each by its ServerType_ text.
             cmbType.FormattingEnabled = True
