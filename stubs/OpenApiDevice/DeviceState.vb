@@ -332,11 +332,13 @@ Public Class DeviceState
                     End If
                     group.AppendChild(copy)
                 Else
-                    ' A user's unchanged password is not sent again (the SdkLibs leave it out): the device keeps it.
-                    Dim password As XmlNode = existing.SelectSingleNode("*[local-name()='Password']")
-                    If password IsNot Nothing AndAlso copy.SelectSingleNode("*[local-name()='Password']") Is Nothing Then
-                        copy.InsertAfter(password.CloneNode(True), copy.SelectSingleNode("*[local-name()='UserName']"))
-                    End If
+                    ' A user's or a track's unchanged password is not sent again (the SdkLibs leave it out): the device keeps it.
+                    For Each name As String In {"Password", "TrackPassword"}
+                        Dim password As XmlNode = existing.SelectSingleNode("*[local-name()='" & name & "']")
+                        If password IsNot Nothing AndAlso copy.SelectSingleNode("*[local-name()='" & name & "']") Is Nothing Then
+                            copy.InsertAfter(password.CloneNode(True), copy.SelectSingleNode("*[local-name()='" & If(name = "Password", "UserName", "EnableTrackPassword") & "']"))
+                        End If
+                    Next
                     group.ReplaceChild(copy, existing)
                 End If
             Next
