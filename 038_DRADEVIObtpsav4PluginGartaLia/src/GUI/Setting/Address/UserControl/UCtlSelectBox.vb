@@ -70,6 +70,9 @@ Namespace GUI.Setting.Address.UserControl
 
         Public Sub New()
             Me.Controls.AddRange(New Control() {rdoSelectList_Acs, rdoBoxName_Acs})
+            ' The radio buttons stand where the fields' (empty) titles are: in front of them.
+            rdoSelectList_Acs.BringToFront()
+            rdoBoxName_Acs.BringToFront()
         End Sub
 
         Public Sub InitControl(ByVal objDefine As DefAbbr.CBoxMode, ByRef objToolTip As ToolTip, ByVal enmType As FSelectList.DataType, _
