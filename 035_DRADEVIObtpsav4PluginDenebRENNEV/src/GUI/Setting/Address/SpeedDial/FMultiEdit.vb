@@ -29,10 +29,10 @@ Namespace GUI.Setting.Address.SpeedDial
 
         Public Property SearchKeyValue() As String
             Get
-                Return txtSearchKey.Text
+                Return If(txtSearchKey.Text = "", "NoSetting", txtSearchKey.Text)
             End Get
             Set(ByVal value As String)
-                txtSearchKey.Text = value
+                txtSearchKey.Text = If(value = "NoSetting", "", value)
             End Set
         End Property
 
