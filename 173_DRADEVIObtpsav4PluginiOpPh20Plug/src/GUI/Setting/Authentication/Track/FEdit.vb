@@ -131,13 +131,13 @@ Namespace GUI.Setting.Authentication.Track
             Me.Controls.AddRange(New Control() {uctlSetting, uctlCopy, uctlScan, uctlFax, uctlPrint, uctlPrintSend, uctlCopyPattern, uctlScanPattern})
             Dim strAll() As String = {"All", "BlackOnly", "Off"}
             Dim strPattern() As String = {"Full", "Standard", "Basic", "Custom1", "Custom2", "Custom3"}
-            InitList(uctlCopy, "lblCopy", strAll)
-            InitList(uctlScan, "lblScan", strAll)
-            InitList(uctlFax, "lblFax", "All", "Off")
-            InitList(uctlPrint, "lblPrint", strAll)
-            InitList(uctlPrintSend, "lblPrintSend", strAll)
-            InitList(uctlCopyPattern, "lblCopyPattern", strPattern)
-            InitList(uctlScanPattern, "lblScanPattern", strPattern)
+            InitList(uctlCopy, ToolTip1, "lblCopy", strAll)
+            InitList(uctlScan, ToolTip1, "lblScan", strAll)
+            InitList(uctlFax, ToolTip1, "lblFax", "All", "Off")
+            InitList(uctlPrint, ToolTip1, "lblPrint", strAll)
+            InitList(uctlPrintSend, ToolTip1, "lblPrintSend", strAll)
+            InitList(uctlCopyPattern, ToolTip1, "lblCopyPattern", strPattern)
+            InitList(uctlScanPattern, ToolTip1, "lblScanPattern", strPattern)
 #End If
             uctlPassword.LabelTitle = GetText("lblPassword")
             uctlTrackInfo.LabelTitle = GetText("lblTrackInfo")
@@ -153,15 +153,15 @@ Namespace GUI.Setting.Authentication.Track
         End Function
 
 #If V6FAMILY Then
-        ''' <summary>A function's or pattern's list: its values, each shown by its text (the editor's "cmb" and the value).</summary>
-        Private Sub InitList(ByVal uctl As UserControl.UCtlListSelect, ByVal strLabel As String, ByVal ParamArray strValues() As String)
+        ''' <summary>A function's or pattern's list: its values, each shown by its text (the editor's "cmb" and the value); the user editor's function lists too.</summary>
+        Friend Shared Sub InitList(ByVal uctl As UserControl.UCtlListSelect, ByVal objToolTip As ToolTip, ByVal strLabel As String, ByVal ParamArray strValues() As String)
             Dim objList As New DRADEVIO.bt.psa.v2.Library.Combo.CComboBoxListItemCollection
             For Each strValue As String In strValues
                 objList.Add(New DRADEVIO.bt.psa.v2.Library.Combo.CComboBoxListItem(strValue, GetText("cmb" & strValue)))
             Next
-            CFormUtility.SetControlStyle(uctl, ToolTip1)
+            CFormUtility.SetControlStyle(uctl, objToolTip)
             uctl.LabelTitle = GetText(strLabel)
-            uctl.InitControl(ToolTip1)
+            uctl.InitControl(objToolTip)
             With uctl.cmbData
                 .DropDownStyle = ComboBoxStyle.DropDownList
                 .DataSource = objList

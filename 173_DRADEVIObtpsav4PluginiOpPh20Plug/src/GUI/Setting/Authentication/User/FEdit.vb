@@ -33,6 +33,8 @@ Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 #End If
+' The V6 and V7 users (176, 171, 170, 035) hold their copy, scan, fax, print and PC send permissions in three ways.
+#Const V6FAMILY = IT5PH42PLUGIN OrElse ICARUSPH10PLUGIN OrElse PELMEDOR OrElse DENEBRENNEVOPH10PLUGIN
 
 Namespace GUI.Setting.Authentication.User
     ''' <summary>
@@ -55,6 +57,15 @@ Namespace GUI.Setting.Authentication.User
         Friend uctlFunction As New UserControl.UCtlCheckList With {.Name = "uctlFunction", .Left = 224, .Top = 132, .Width = 364, .Height = 124}
         Friend WithEvents btnOK_Acs As New Button With {.Name = "btnOK_Acs", .Left = 404, .Top = 268, .Width = 88}
         Friend btnCancel_Acs As New Button With {.Name = "btnCancel_Acs", .Left = 500, .Top = 268, .Width = 88, .DialogResult = DialogResult.Cancel}
+#If V6FAMILY Then
+        ' The permissions their pages list and move (all, black and white only, none), as the track editor's.
+        Friend uctlCopy As New UserControl.UCtlListSelect With {.Name = "uctlCopy", .Left = 12, .Top = 264, .Width = 576}
+        Friend uctlScan As New UserControl.UCtlListSelect With {.Name = "uctlScan", .Left = 12, .Top = 290, .Width = 576}
+        Friend uctlFax As New UserControl.UCtlListSelect With {.Name = "uctlFax", .Left = 12, .Top = 316, .Width = 576}
+        Friend uctlPrint As New UserControl.UCtlListSelect With {.Name = "uctlPrint", .Left = 12, .Top = 342, .Width = 576}
+        Friend uctlPrintSend As New UserControl.UCtlListSelect With {.Name = "uctlPrintSend", .Left = 12, .Top = 368, .Width = 576}
+        Private myCopy2, myScan2, myFax2, myPrint2, myPrintSend2 As New Parameter.CComboBox
+#End If
         Private myEditUserInfo As MfpData.Device.UserAuth.CUserInfo
         Private mySingle As Boolean
         ' The fields' edit states: EditState's when several users are edited, else each field is the user's own.
@@ -86,6 +97,13 @@ Namespace GUI.Setting.Authentication.User
                 myFax = value.FaxEnabledCheck
                 myBox = value.BoxEnabledCheck
                 myPrint = value.PrintEnabledCheck
+#If V6FAMILY Then
+                myCopy2 = value.CopyEnabledCheck2
+                myScan2 = value.ScanEnabledCheck2
+                myFax2 = value.FaxEnabledCheck2
+                myPrint2 = value.PrintEnabledCheck2
+                myPrintSend2 = value.PrintSendEnabledCheck2
+#End If
             End Set
         End Property
 #End If
@@ -111,6 +129,18 @@ Namespace GUI.Setting.Authentication.User
             uctlMailAddress.InitControl(Define.Validater.DefAuth_AuthUserSetting.Address, GUI.UserComponent.PsaInputText.ControlType.Text, Nothing, ToolTip1)
             uctlPassword.LabelSupplement = ""
             uctlMailAddress.LabelSupplement = ""
+#If V6FAMILY Then
+            Me.ClientSize = New Drawing.Size(600, 444)
+            btnOK_Acs.Top = 404
+            btnCancel_Acs.Top = 404
+            Me.Controls.AddRange(New Control() {uctlCopy, uctlScan, uctlFax, uctlPrint, uctlPrintSend})
+            Dim strAll() As String = {"All", "BlackOnly", "Off"}
+            Track.FEdit.InitList(uctlCopy, ToolTip1, "lblCopy", strAll)
+            Track.FEdit.InitList(uctlScan, ToolTip1, "lblScan", strAll)
+            Track.FEdit.InitList(uctlFax, ToolTip1, "lblFax", "All", "Off")
+            Track.FEdit.InitList(uctlPrint, ToolTip1, "lblPrint", strAll)
+            Track.FEdit.InitList(uctlPrintSend, ToolTip1, "lblPrintSend", strAll)
+#End If
         End Sub
 
         Public Property EditUserInfo() As MfpData.Device.UserAuth.CUserInfo
@@ -128,12 +158,22 @@ Namespace GUI.Setting.Authentication.User
                     uctlFunction.BeginUpdate()
                     uctlFunction.SetData(UserControl.UCtlCheckList.ITEM_ColorPrint, .ColorPrint.IsPrint, myColor)
                     uctlFunction.SetData(UserControl.UCtlCheckList.ITEM_BwPrint, .BwPrint.IsPrint, myBw)
+#If V6FAMILY Then
+                    uctlFunction.SetData(UserControl.UCtlCheckList.ITEM_Box, .FunctionLimit.IsEnableBox, myBox)
+                    uctlFunction.EndUpdate()
+                    uctlCopy.SetData(.FunctionLimit.EnableCopy2, myCopy2)
+                    uctlScan.SetData(.FunctionLimit.EnableScan2, myScan2)
+                    uctlFax.SetData(.FunctionLimit.EnableFaxSend2, myFax2)
+                    uctlPrint.SetData(.FunctionLimit.EnablePrint2, myPrint2)
+                    uctlPrintSend.SetData(.FunctionLimit.EnablePrintSend2, myPrintSend2)
+#Else
                     uctlFunction.SetData(UserControl.UCtlCheckList.ITEM_Copy, .FunctionLimit.IsEnableCopy, myCopy)
                     uctlFunction.SetData(UserControl.UCtlCheckList.ITEM_Scan, .FunctionLimit.IsEnableScan, myScan)
                     uctlFunction.SetData(UserControl.UCtlCheckList.ITEM_FaxSend, .FunctionLimit.IsEnableFaxSend, myFax)
                     uctlFunction.SetData(UserControl.UCtlCheckList.ITEM_Box, .FunctionLimit.IsEnableBox, myBox)
                     uctlFunction.SetData(UserControl.UCtlCheckList.ITEM_Print, .FunctionLimit.IsEnablePrint, myPrint)
                     uctlFunction.EndUpdate()
+#End If
                 End With
             End Set
         End Property
@@ -146,11 +186,20 @@ Namespace GUI.Setting.Authentication.User
                 uctlTrack.GetData(.TrackName, myTrack)
                 uctlFunction.GetData(UserControl.UCtlCheckList.ITEM_ColorPrint, .ColorPrint.IsPrint, myColor)
                 uctlFunction.GetData(UserControl.UCtlCheckList.ITEM_BwPrint, .BwPrint.IsPrint, myBw)
+#If V6FAMILY Then
+                uctlFunction.GetData(UserControl.UCtlCheckList.ITEM_Box, .FunctionLimit.IsEnableBox, myBox)
+                uctlCopy.GetData(.FunctionLimit.EnableCopy2, myCopy2)
+                uctlScan.GetData(.FunctionLimit.EnableScan2, myScan2)
+                uctlFax.GetData(.FunctionLimit.EnableFaxSend2, myFax2)
+                uctlPrint.GetData(.FunctionLimit.EnablePrint2, myPrint2)
+                uctlPrintSend.GetData(.FunctionLimit.EnablePrintSend2, myPrintSend2)
+#Else
                 uctlFunction.GetData(UserControl.UCtlCheckList.ITEM_Copy, .FunctionLimit.IsEnableCopy, myCopy)
                 uctlFunction.GetData(UserControl.UCtlCheckList.ITEM_Scan, .FunctionLimit.IsEnableScan, myScan)
                 uctlFunction.GetData(UserControl.UCtlCheckList.ITEM_FaxSend, .FunctionLimit.IsEnableFaxSend, myFax)
                 uctlFunction.GetData(UserControl.UCtlCheckList.ITEM_Box, .FunctionLimit.IsEnableBox, myBox)
                 uctlFunction.GetData(UserControl.UCtlCheckList.ITEM_Print, .FunctionLimit.IsEnablePrint, myPrint)
+#End If
             End With
             Me.DialogResult = DialogResult.OK
         End Sub
