@@ -107,6 +107,13 @@ Namespace Library
                                        ByVal objToolTip As ToolTip, ByVal objHelpProvider As HelpProvider, ByVal strHelpFolderPath As String, _
                                        ByVal blnFixedSize As Boolean, ByVal blnShowInTaskbar As Boolean, ByVal blnSetResource As Boolean)
             Dim parts() As String = enmSize.ToString().Split("_"c)
+            ' The buttons, and what stands in their row (the help link), keep their distance from
+            ' the bottom when the dialog is sized here or after (a dialog that hides a part).
+            If btnOK IsNot Nothing Then
+                For Each ctrl As Control In btnOK.Parent.Controls
+                    If ctrl.Top >= btnOK.Top Then ctrl.Anchor = (ctrl.Anchor And Not AnchorStyles.Top) Or AnchorStyles.Bottom
+                Next
+            End If
             target.ClientSize = New Drawing.Size(CInt(parts(1)), CInt(parts(2)))
             If blnFixedSize Then
                 target.FormBorderStyle = FormBorderStyle.FixedDialog
