@@ -620,7 +620,7 @@ Public Class Plugin035Tests
     End Sub
 
     <Fact>
-    Public Sub UserAddedInItsPageTakesTheTemplateChosenAndIsWritten()
+    Public Sub UserAddedInItsPageTakesTheTemplateChosenOpensInItsEditorAgainAndIsWritten()
         ' The program's user templates (Systemdata\Template\Template.xml beside the data folder): the
         ' second limits the total prints to 500.
         Dim plugin As CDenebRENNEVOPh10Plugin = NewPlugin()
@@ -653,12 +653,21 @@ Public Class Plugin035Tests
         Assert.True(carol.AuthUserSetting.TotalPrint.IsLimitOn)
         Assert.Equal("500", carol.AuthUserSetting.TotalPrint.Limit)
         Assert.Equal("carol-pass", carol.AuthUserSetting.Password)
+        ' The new row opens in its editor again before the write, where the user gives carol a mail address.
+        Dim users As ListView = Find(Of ListView)(userView, "lstUser")
+        users.SelectedItems.Clear()
+        users.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "carol").Selected = True
+        Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(userView, "btnEdit_AcsD").PerformClick(),
+                                          Sub(f) Find(Of GUI.Setting.Authentication.UserControl.UCtlInputText)(f, "uctlMailAddress").Controls("txtData").Text = "carol@example.com"))
         view.SetMenuEnabled()
         Answering(Sub() Assert.True(view.WriteDevice()))
 
         Dim reopened As FDeviceView = Open(NewPlugin())
         Assert.Equal({"alice", "bob", "carol"}, UserNames(reopened))
-        Assert.Equal("500", reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Single(Function(u) u.AuthUserSetting.UserName = "carol").AuthUserSetting.TotalPrint.Limit)
+        With reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Single(Function(u) u.AuthUserSetting.UserName = "carol").AuthUserSetting
+            Assert.Equal("500", .TotalPrint.Limit)
+            Assert.Equal("carol@example.com", .Address)
+        End With
     End Sub
 
     <Fact>

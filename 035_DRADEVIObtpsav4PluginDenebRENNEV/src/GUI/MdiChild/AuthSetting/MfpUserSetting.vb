@@ -691,7 +691,7 @@ Namespace GUI.MdiChild.AuthSetting
                 If Me.GetObject(intIndex).IsError Then
                     objUser = New CUserInfo
                     objUser.SetDefault()
-                ElseIf Me.GetObject(intIndex).EditFlag = CEnumDefine.EEditFlag.Entry Then
+                ElseIf Me.GetObject(intIndex).EditFlag = CEnumDefine.EEditFlag.Appended Then
                     objUser = New CUserInfo
                     objUser.SetDefault()
                 Else
