@@ -72,15 +72,6 @@ Public Class Plugin037Tests
         Return view
     End Function
 
-    ''' <summary>Answers a file dialog (Mono's: the file name box is its editable combo box) with a path.</summary>
-    Private Shared Sub TypeFileName(ByVal dialog As Form, ByVal fileName As String)
-        Dim all As Func(Of Control, IEnumerable(Of Control)) = Nothing
-        all = Function(c) c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(all(x)))
-        For Each box As ComboBox In all(dialog).OfType(Of ComboBox).Where(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-            box.Text = fileName
-        Next
-    End Sub
-
     Private Shared Function Registered(ByVal abbrs As CAbbrCollection) As IEnumerable(Of String)
         Return abbrs.Cast(Of CAbbr).Where(Function(a) a.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(a) a.Name).ToList()
     End Function
@@ -152,9 +143,9 @@ Public Class Plugin037Tests
         Dim plugin As CMitaLio = NewPlugin()
         Dim view As FDeviceView = Open(plugin)
         Dim exported As String = Path.Combine(m_Folder, "exported.dat")
-        ' On the users page, File > Export > Users, the file dialog answered with the file's name.
+        ' On the users page, File > Export > Users, the file dialog answered with the file's name, the key with the plug-in's.
         ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
-        Answering(Sub() ClickMenu(view, "MenuItem_0_4_1"), Sub(dialog) TypeFileName(dialog, exported))
+        Answering(Sub() ClickMenu(view, "MenuItem_0_4_1"), Sub(dialog) ChooseBackup(dialog, exported, CryptoKey))
         Assert.True(File.Exists(exported))
 
         Assert.True(plugin.SaveLocalFile(exported, CryptoKey, Path.Combine(m_Folder, "saved.dat"), CryptoKey))
@@ -201,7 +192,7 @@ Public Class Plugin037Tests
         Assert.Equal({"Office", "Lab"}, reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Where(Function(t) t.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(t) t.TrackSetting.TrackName))
     End Sub
 
-    ''' <summary>Answers the backup import's file dialog with the file and its key prompt with the key.</summary>
+    ''' <summary>Answers the backup's file dialog with the file and its key prompt with the key (twice where the export asks it).</summary>
     Private Shared Sub ChooseBackup(ByVal dialog As Form, ByVal fileName As String, ByVal key As String)
         Dim owner As Reflection.FieldInfo = dialog.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         If owner IsNot Nothing AndAlso TypeOf owner.GetValue(dialog) Is FileDialog Then
@@ -210,30 +201,40 @@ Public Class Plugin037Tests
             Next
         ElseIf dialog.Name = "FInputCryptoKey" Then
             Find(Of TextBox)(dialog, "txtKey").Text = key
+            Find(Of TextBox)(dialog, "txtConfirm").Text = key
         End If
     End Sub
 
     <Fact>
-    Public Sub AddressBookImportedFromABackupFileWithItsKeyOnly()
+    Public Sub AddressBookExportedWithAKeyIsImportedWithThatKeyOnly()
         ' The backup: the device's data as loaded (which the import reads) with one speed dial renamed,
-        ' exported with the plug-in's key.
-        Dim plugin As CMitaLio = NewPlugin()
-        Dim view As FDeviceView = Open(plugin)
+        ' saved by File > Export > Address book under the key the user types twice.
+        Dim view As FDeviceView = Open(NewPlugin())
         Dim backup As String = Path.Combine(m_Folder, "backup.bin")
+        Const BackupKey As String = "backup key"
         view.TargetDevice.DeviceDataB02.Address.AbbrCollection(1).Name = "Imported desk"
-        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, backup, CryptoKey))
+        ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Assert.Contains("FInputCryptoKey", Answering(Sub() ClickMenu(view, "MenuItem_0_4_0"), Sub(dialog) ChooseBackup(dialog, backup, BackupKey)))
 
+        ' A wrong key (the plug-in's): the file is not read, and the message says so (Mono's message box keeps its text in msgbox_text).
         Dim wrongKey As FDeviceView = Open(NewPlugin())
         ShowFunction(wrongKey, CMitaLioTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
-        Answering(Sub() ClickMenu(wrongKey, "MenuItem_0_3_0"), Sub(dialog) ChooseBackup(dialog, backup, "wrong key"))
+        Dim said As New List(Of Object)
+        Answering(Sub() ClickMenu(wrongKey, "MenuItem_0_3_0"),
+                  Sub(dialog)
+                      ChooseBackup(dialog, backup, CryptoKey)
+                      Dim text As Reflection.FieldInfo = dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                      If text IsNot Nothing Then said.Add(text.GetValue(dialog))
+                  End Sub)
         Assert.DoesNotContain("Imported desk", wrongKey.TargetDevice.DeviceData.Address.AbbrCollection.Cast(Of CAbbr).Select(Function(a) a.Name))
+        Assert.Equal(Library.CResource.GetResource("Message_FailedFileUnmatchPassword", "", ""), Assert.Single(said))
 
         Dim rightKey As FDeviceView = Open(NewPlugin())
         ' An auth restore first leaves the device's auth settings otherwise than the backup holds them.
         ShowFunction(rightKey, CMitaLioTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
         Answering(Sub() ClickMenu(rightKey, "MenuItem_0_6"))
         ShowFunction(rightKey, CMitaLioTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
-        Answering(Sub() ClickMenu(rightKey, "MenuItem_0_3_0"), Sub(dialog) ChooseBackup(dialog, backup, CryptoKey))
+        Answering(Sub() ClickMenu(rightKey, "MenuItem_0_3_0"), Sub(dialog) ChooseBackup(dialog, backup, BackupKey))
         ' The backup's entries are marked to write, and Write sends them.
         Answering(Sub() Find(Of Button)(rightKey, "btnWrite_AcsD").PerformClick())
 
@@ -246,7 +247,7 @@ Public Class Plugin037Tests
         Dim view As FDeviceView = Open(NewPlugin())
         Dim backup As String = Path.Combine(m_Folder, "users.bin")
         ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
-        Answering(Sub() ClickMenu(view, "MenuItem_0_4_1"), Sub(dialog) TypeFileName(dialog, backup))
+        Answering(Sub() ClickMenu(view, "MenuItem_0_4_1"), Sub(dialog) ChooseBackup(dialog, backup, CryptoKey))
         Dim results As New List(Of String)
         Dim restore As Action = Sub()
                                     ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")

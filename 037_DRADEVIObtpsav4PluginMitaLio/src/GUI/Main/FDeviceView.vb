@@ -352,7 +352,10 @@ Namespace GUI.Main
         Private Sub Export(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExportAddress.Click, mnuFileExportUser.Click, mnuFileExportTrack.Click, mnuFileExportAll.Click
             Using dialog As New SaveFileDialog With {.Filter = Utility.CConst.MFP_FILE_FILTER, .DefaultExt = Utility.CConst.MFP_FILE_EXT}
                 If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
-                If Not CLocalFileConctol.ExportToFile(Me.TargetDevice, Me.TargetDeviceManagementInfo, dialog.FileName, m_Plugin.CryptoKey) Then
+                ' The backup's crypto key, asked twice: the import from a backup file asks it again.
+                Dim key As New FInputCryptoKey(m_Plugin.HelpFolderPath, FInputCryptoKey.OpenMode.DoRestore) With {.EnableConfirm = True}
+                If key.ShowDialog(Me) <> DialogResult.OK Then Return
+                If Not CLocalFileConctol.ExportToFile(Me.TargetDevice, Me.TargetDeviceManagementInfo, dialog.FileName, key.Key) Then
                     Dim msg As New CMessageBox(m_Plugin.MessageBoxTitle)
                     msg.ShowErrorMsg("Message_WriteError", "")
                 End If
@@ -382,7 +385,14 @@ Namespace GUI.Main
                 ' restore checks the device against (DeviceDataB02).
                 If result Then device.DeviceDataB02 = Me.TargetDevice.DeviceDataB02.Copy
             End If
-            If Not result Then Return
+            If Not result Then
+                If Not import.UserCancel Then
+                    ' A file its key does not open (or of another device).
+                    Dim msg As New CMessageBox(m_Plugin.MessageBoxTitle)
+                    msg.ShowErrorMsg("Message_FailedFileUnmatchPassword", "")
+                End If
+                Return
+            End If
             Me.TargetDevice = device
             BuildFunctionTree()
         End Sub
