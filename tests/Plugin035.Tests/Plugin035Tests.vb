@@ -671,7 +671,7 @@ Public Class Plugin035Tests
     End Sub
 
     <Fact>
-    Public Sub TrackAddedInItsPageIsWrittenBesideTheLoadedOnes()
+    Public Sub TrackAddedInItsPageOpensInItsEditorAgainAndIsWrittenBesideTheLoadedOnes()
         ' The program's track templates (Systemdata\Template\Template.xml beside the data folder).
         Dim plugin As CDenebRENNEVOPh10Plugin = NewPlugin()
         plugin.DataFolderPath = Path.Combine(m_Folder, "Data") & Path.DirectorySeparatorChar
@@ -688,12 +688,18 @@ Public Class Plugin035Tests
                                                      If dialog.Name = "FEdit" Then Find(Of TextBox)(dialog, "txtTrackName").Text = "Design"
                                                  End Sub)
         Assert.Equal({"FList", "FEdit"}, asked)
+        ' The new row opens in its editor again before the write, where the user renames it Studio.
+        Dim tracks As ListView = Find(Of ListView)(trackView, "lstTrack")
+        tracks.SelectedItems.Clear()
+        tracks.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "Design").Selected = True
+        Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(trackView, "btnEdit_AcsD").PerformClick(),
+                                          Sub(f) Find(Of TextBox)(f, "txtTrackName").Text = "Studio"))
         view.SetMenuEnabled()
         Answering(Sub() Assert.True(view.WriteDevice()))
 
         ' The loaded tracks stay; the new one is created beside them.
         Dim reopened As FDeviceView = Open(NewPlugin())
-        Assert.Equal({"Office", "Lab", "Design"}, reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Select(Function(t) t.TrackSetting.TrackName))
+        Assert.Equal({"Office", "Lab", "Studio"}, reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Select(Function(t) t.TrackSetting.TrackName))
     End Sub
 
     <Fact>

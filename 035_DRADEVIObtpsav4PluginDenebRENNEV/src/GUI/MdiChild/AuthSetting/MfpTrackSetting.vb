@@ -707,7 +707,7 @@ Namespace GUI.MdiChild.AuthSetting
 					'エラーデータ
 					objOriginalInfo = New CTrackInfo
 					objOriginalInfo.SetDefault()
-				ElseIf [GetObject](intObjectIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.Entry Then
+				ElseIf [GetObject](intObjectIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended Then
 					'新規データ
 					objOriginalInfo = New CTrackInfo
 					objOriginalInfo.SetDefault()
