@@ -305,13 +305,20 @@ Public Class Plugin174Tests
         Assert.Contains("carol", Column(list, 1))
         list.Items(Column(list, 1).ToList().IndexOf("bob")).Selected = True
         Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(userView, "btnEdit_AcsD").PerformClick(),
-                                          Sub(dialog) Find(Of GUI.Setting.Authentication.UserControl.UCtlInputText)(dialog, "uctlPassword").Controls("txtData").Text = "bob-2026"))
+                                          Sub(dialog)
+                                              Find(Of GUI.Setting.Authentication.UserControl.UCtlInputText)(dialog, "uctlPassword").Controls("txtData").Text = "bob-2026"
+                                              Find(Of GUI.Setting.Authentication.UserControl.UCtlInputText)(dialog, "uctlMailAddress").Controls("txtData").Text = "bob@example.com"
+                                          End Sub))
+        ' The list fills each column from the entry: the user's address follows their name.
+        Assert.Equal("bob@example.com", Column(list, 2)(Column(list, 1).ToList().IndexOf("bob")))
         Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
 
         Dim reopened As FDeviceView = Open(NewPlugin())
         Dim users As List(Of CUserInfo) = reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).ToList()
         Assert.Equal("bob-2026", users.Single(Function(u) u.AuthUserSetting.UserName = "bob").AuthUserSetting.Password)
         Assert.Equal("carol-pass", users.Single(Function(u) u.AuthUserSetting.UserName = "carol").AuthUserSetting.Password)
+        Dim reopenedList As ListView = Find(Of ListView)(ShowFunction(reopened, CIT5Ph33PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting"), "lstUser")
+        Assert.Equal("bob@example.com", Column(reopenedList, 2)(Column(reopenedList, 1).ToList().IndexOf("bob")))
     End Sub
 
     <Fact>

@@ -61,6 +61,12 @@ Namespace GUI.MdiChild.AddressSetting
                 Dim item As New ListViewItem(m_ParameterInfo.GetStatusMessage(objGroup.EditFlag)) With {.Tag = i}
                 item.SubItems.Add(objGroup.GroupAbbrNo)
                 item.SubItems.Add(objGroup.Name)
+#If IT5PH33PLUGIN Then
+                ' 174's further columns (Utility.CGroupAbbr's): the member speed dials, frequently used, search key.
+                item.SubItems.Add(String.Join(", ", objGroup.AbbrNoList.Cast(Of String)()))
+                item.SubItems.Add(m_ParameterInfo.GetWellUse(String.Equals(objGroup.WellUse, CStr(True), StringComparison.OrdinalIgnoreCase)))
+                item.SubItems.Add(If(objGroup.IsExist(), m_ParameterInfo.GetSearchKey(objGroup.SearchKey), ""))
+#End If
                 lstGroup.Items.Add(item)
             Next
             lstGroup.EndUpdate()

@@ -20,6 +20,7 @@ Namespace GUI.MdiChild.AuthSetting
         Friend WithEvents btnAdd_AcsD As New Button With {.Name = "btnAdd_AcsD", .Left = 8, .Top = 6, .Width = 100}
         Friend WithEvents btnEdit_AcsD As New Button With {.Name = "btnEdit_AcsD", .Left = 116, .Top = 6, .Width = 100}
         Friend WithEvents btnDelete_Acs As New Button With {.Name = "btnDelete_Acs", .Left = 224, .Top = 6, .Width = 100}
+        Private ReadOnly myListColumn As MainControl.CListView.CListColumnCollection
 
         Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As DataObjectV67.CDevice, ByVal _ParameterInfo As CParameterInfo)
             MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)
@@ -27,6 +28,10 @@ Namespace GUI.MdiChild.AuthSetting
             pnlButton.Controls.AddRange(New Control() {btnAdd_AcsD, btnEdit_AcsD, btnDelete_Acs})
             Me.Controls.AddRange(New Control() {lstTrack, pnlTitle, pnlButton})
             CFormUtility.SetControlStyle(Me, ToolTip1)
+            ' The columns depend on the track type; they are set once, as a column sized to its
+            ' header (-2) set again on the shown list takes its whole width.
+            myListColumn = Utility.CTrack.CreateListColumns(m_ParameterInfo.IsTrackTypePassword(m_DeviceInfo), m_DeviceInfo.IsMonoMachine)
+            Utility.CTrack.ResetListColumns(myListColumn, lstTrack)
             DispListView()
         End Sub
 
@@ -37,19 +42,19 @@ Namespace GUI.MdiChild.AuthSetting
         End Property
 
         ''' <summary>
-        ''' Rebuilds the columns (they depend on the track type) and the rows (status, track name)
-        ''' from the device data; a row's Tag is its index in the collection.
+        ''' Rebuilds the rows from the device data, each visible column filled by its item number; a
+        ''' row's Tag is its index in the collection.
         ''' </summary>
         Public Sub DispListView()
-            Dim blnPassword As Boolean = m_ParameterInfo.IsTrackTypePassword(m_DeviceInfo)
-            Utility.CTrack.ResetListColumns(Utility.CTrack.CreateListColumns(blnPassword, m_DeviceInfo.IsMonoMachine), lstTrack)
             lstTrack.BeginUpdate()
+            lstTrack.Items.Clear()
             For i As Integer = 0 To TrackCollection.Count - 1
                 Dim objTrack As DataObjectV67.Device.UserAuth.CTrackInfo = TrackCollection(i)
                 If objTrack.EditFlag = CEnumDefine.EEditFlag.NotRegistered OrElse objTrack.EditFlag = CEnumDefine.EEditFlag.Deleted Then Continue For
-                Dim item As New ListViewItem(m_ParameterInfo.GetStatusMessage(objTrack.EditFlag)) With {.Tag = i}
-                If blnPassword Then item.SubItems.Add(New String("*"c, Len(objTrack.TrackSetting.TrackPassword)))
-                item.SubItems.Add(objTrack.TrackSetting.TrackName)
+                Dim item As New ListViewItem(GetItemData(objTrack, 0)) With {.Tag = i}
+                For j As Integer = 1 To myListColumn.Count - 1
+                    If myListColumn(j).ColumnVisible Then item.SubItems.Add(GetItemData(objTrack, myListColumn(j).ItemNo))
+                Next
                 lstTrack.Items.Add(item)
             Next
             lstTrack.EndUpdate()
@@ -57,6 +62,50 @@ Namespace GUI.MdiChild.AuthSetting
             Utility.CTrack.DataCount(m_DeviceInfo.DeviceData.Authentication, intMax, intEntry, intEmpty, intError)
             lblTrackItemCount.Text = intEntry.ToString() & " / " & intMax.ToString()
         End Sub
+
+        ''' <summary>
+        ''' The text of a track's cell in the column of the item number (Utility.CTrack's SUBITEM
+        ''' constants); its password masked.
+        ''' </summary>
+        Private Function GetItemData(ByVal objTrack As DataObjectV67.Device.UserAuth.CTrackInfo, ByVal intItemNo As Integer) As String
+            With objTrack.TrackSetting
+                Select Case intItemNo
+                    Case Utility.CTrack.SUBITEM_EDIT_MODE
+                        Return m_ParameterInfo.GetStatusMessage(objTrack.EditFlag)
+                    Case Utility.CTrack.SUBITEM_NAME
+                        ' Where tracks go by password, the column is the track information.
+                        Return If(m_ParameterInfo.IsTrackTypePassword(m_DeviceInfo), .TrackInfo, .TrackName)
+                    Case Utility.CTrack.SUBITEM_PRINT_ENABLED
+                        Return m_ParameterInfo.GetTrackPrintEnabled(objTrack.TrackSetting)
+                    Case Utility.CTrack.SUBITEM_ENABLED_COPY
+                        Return m_ParameterInfo.GetFunctionEnabled3way(.FunctionLimit.EnableCopy2)
+                    Case Utility.CTrack.SUBITEM_ENABLED_SCAN
+                        Return m_ParameterInfo.GetFunctionEnabled3way(.FunctionLimit.EnableScan2)
+                    Case Utility.CTrack.SUBITEM_ENABLED_FAX
+                        Return m_ParameterInfo.GetFunctionEnabled3way(.FunctionLimit.EnableFaxSend2)
+                    Case Utility.CTrack.SUBITEM_ENABLED_PRINT
+                        Return m_ParameterInfo.GetFunctionEnabled3way(.FunctionLimit.EnablePrint2)
+                    Case Utility.CTrack.SUBITEM_ENABLED_PRINT_SEND
+                        Return m_ParameterInfo.GetFunctionEnabled3way(.FunctionLimit.EnablePrintSend2)
+                    Case Utility.CTrack.SUBITEM_TOTAL_LIMIT
+                        Return m_ParameterInfo.GetCounterLimit(.TotalPrint.IsLimitOn, .TotalPrint.Limit, objTrack.TrackCounter.TotalCounter(m_DeviceInfo.IsMonoMachine))
+                    Case Utility.CTrack.SUBITEM_COLOR_LIMIT_MANAGE
+                        Return m_ParameterInfo.GetCounterLimit(.ColorPrint.IsLimitOn, .ColorPrint.Limit, objTrack.TrackCounter.ColorCounter(m_DeviceInfo.DeviceData.Authentication.AuthSetting.UserAndTrack))
+                    Case Utility.CTrack.SUBITEM_BW_LIMIT_MANAGE
+                        Return m_ParameterInfo.GetCounterLimit(.BwPrint.IsLimitOn, .BwPrint.Limit, objTrack.TrackCounter.BwCounter(m_DeviceInfo.DeviceData.Authentication.AuthSetting.UserAndTrack))
+                    Case Utility.CTrack.SUBITEM_PASSWORD
+                        Return New String("*"c, Len(.TrackPassword))
+                    Case Utility.CTrack.SUBITEM_BOX_OWNERNUMBER
+                        Return Utility.CTrack.GetTrackBoxCount(.TrackID, m_DeviceInfo.DeviceDataB02.DeviceBox.UserBoxList).ToString()
+                    Case Utility.CTrack.SUBITEM_BOX_LIMIT_MANAGE
+                        Return m_ParameterInfo.GetBoxLimit(.BoxNumberLimit.IsLimitOn, .BoxNumberLimit.Limit)
+                    Case Utility.CTrack.SUBITEM_ACCOUNT_STOP
+                        Return If(.AccountStop = "On", m_ParameterInfo(.AccountStop), m_ParameterInfo.AccountNonStop(.AccountStop))
+                    Case Else
+                        Return ""
+                End Select
+            End With
+        End Function
 
         Public Sub SetButtonsEnabled()
             btnEdit_AcsD.Enabled = lstTrack.SelectedItems.Count = 1

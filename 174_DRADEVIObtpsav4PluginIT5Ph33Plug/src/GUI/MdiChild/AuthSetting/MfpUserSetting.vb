@@ -19,6 +19,7 @@ Namespace GUI.MdiChild.AuthSetting
         Friend WithEvents btnAdd_AcsD As New Button With {.Name = "btnAdd_AcsD", .Left = 8, .Top = 6, .Width = 100}
         Friend WithEvents btnEdit_AcsD As New Button With {.Name = "btnEdit_AcsD", .Left = 116, .Top = 6, .Width = 100}
         Friend WithEvents btnDelete_Acs As New Button With {.Name = "btnDelete_Acs", .Left = 224, .Top = 6, .Width = 100}
+        Private ReadOnly myListColumn As MainControl.CListView.CListColumnCollection
 
         Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As DataObjectV67.CDevice, ByVal _ParameterInfo As CParameterInfo)
             MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo)
@@ -26,7 +27,8 @@ Namespace GUI.MdiChild.AuthSetting
             pnlButton.Controls.AddRange(New Control() {btnAdd_AcsD, btnEdit_AcsD, btnDelete_Acs})
             Me.Controls.AddRange(New Control() {lstUser, pnlTitle, pnlButton})
             CFormUtility.SetControlStyle(Me, ToolTip1)
-            Utility.CUser.ResetListColumns(Utility.CUser.CreateListColumns(m_DeviceInfo.IsMonoMachine), lstUser)
+            myListColumn = Utility.CUser.CreateListColumns(m_DeviceInfo.IsMonoMachine)
+            Utility.CUser.ResetListColumns(myListColumn, lstUser)
             DispListView()
         End Sub
 
@@ -37,8 +39,8 @@ Namespace GUI.MdiChild.AuthSetting
         End Property
 
         ''' <summary>
-        ''' Rebuilds the rows (status, user name) from the device data; a row's Tag is its index in
-        ''' the collection.
+        ''' Rebuilds the rows from the device data, each visible column filled by its item number; a
+        ''' row's Tag is its index in the collection.
         ''' </summary>
         Public Sub DispListView()
             lstUser.BeginUpdate()
@@ -46,8 +48,10 @@ Namespace GUI.MdiChild.AuthSetting
             For i As Integer = 0 To UserCollection.Count - 1
                 Dim objUser As DataObjectV67.Device.UserAuth.CUserInfo = UserCollection(i)
                 If objUser.EditFlag = CEnumDefine.EEditFlag.NotRegistered OrElse objUser.EditFlag = CEnumDefine.EEditFlag.Deleted Then Continue For
-                Dim item As New ListViewItem(m_ParameterInfo.GetStatusMessage(objUser.EditFlag)) With {.Tag = i}
-                item.SubItems.Add(objUser.AuthUserSetting.UserName)
+                Dim item As New ListViewItem(GetItemData(objUser, 0)) With {.Tag = i}
+                For j As Integer = 1 To myListColumn.Count - 1
+                    If myListColumn(j).ColumnVisible Then item.SubItems.Add(GetItemData(objUser, myListColumn(j).ItemNo))
+                Next
                 lstUser.Items.Add(item)
             Next
             lstUser.EndUpdate()
@@ -55,6 +59,66 @@ Namespace GUI.MdiChild.AuthSetting
             Utility.CUser.DataCount(m_DeviceInfo.DeviceData.Authentication, intMax, intEntry, intEmpty, intError)
             lblUserItemCount.Text = intEntry.ToString() & " / " & intMax.ToString()
         End Sub
+
+        ''' <summary>The text of a user's cell in the column of the item number (Utility.CUser's SUBITEM constants).</summary>
+        Private Function GetItemData(ByVal objUser As DataObjectV67.Device.UserAuth.CUserInfo, ByVal intItemNo As Integer) As String
+            With objUser.AuthUserSetting
+                Select Case intItemNo
+                    Case Utility.CUser.SUBITEM_EDIT_MODE
+                        Return m_ParameterInfo.GetStatusMessage(objUser.EditFlag)
+                    Case Utility.CUser.SUBITEM_NAME
+                        ' Under server authentication a user is named with their server.
+                        If m_ParameterInfo.IsAuthTypeServer(m_DeviceInfo, True) AndAlso .ServerName <> "" Then Return .UserName & " - " & .ServerName
+                        Return .UserName
+                    Case Utility.CUser.SUBITEM_ADDRESS
+                        Return .Address
+                    Case Utility.CUser.SUBITEM_PRINT_ENABLED
+                        Return m_ParameterInfo.GetUserPrintEnabled(objUser.AuthUserSetting)
+                    Case Utility.CUser.SUBITEM_ENABLED_COPY
+                        Return m_ParameterInfo.GetFunctionEnabled3way(.FunctionLimit.EnableCopy2)
+                    Case Utility.CUser.SUBITEM_ENABLED_SCAN
+                        Return m_ParameterInfo.GetFunctionEnabled3way(.FunctionLimit.EnableScan2)
+                    Case Utility.CUser.SUBITEM_ENABLED_FAX
+                        Return m_ParameterInfo.GetFunctionEnabled3way(.FunctionLimit.EnableFaxSend2)
+                    Case Utility.CUser.SUBITEM_ENABLED_BOX
+                        Return m_ParameterInfo.GetFunctionEnabled(.FunctionLimit.IsEnableBox)
+                    Case Utility.CUser.SUBITEM_ENABLED_PRINT
+                        Return m_ParameterInfo.GetFunctionEnabled3way(.FunctionLimit.EnablePrint2)
+                    Case Utility.CUser.SUBITEM_ENABLED_PRINT_SEND
+                        Return m_ParameterInfo.GetFunctionEnabled3way(.FunctionLimit.EnablePrintSend2)
+                    Case Utility.CUser.SUBITEM_TOTAL_LIMIT
+                        Return m_ParameterInfo.GetCounterLimit(.TotalPrint.IsLimitOn, .TotalPrint.Limit, objUser.AuthCounter.TotalCounter(m_DeviceInfo.IsMonoMachine))
+                    Case Utility.CUser.SUBITEM_COLOR_LIMIT_MANAGE
+                        Return m_ParameterInfo.GetCounterLimit(.ColorPrint.IsLimitOn, .ColorPrint.Limit, objUser.AuthCounter.ColorCounter(m_DeviceInfo.DeviceData.Authentication.AuthSetting.UserAndTrack))
+                    Case Utility.CUser.SUBITEM_BW_LIMIT_MANAGE
+                        Return m_ParameterInfo.GetCounterLimit(.BwPrint.IsLimitOn, .BwPrint.Limit, objUser.AuthCounter.BwCounter(m_DeviceInfo.DeviceData.Authentication.AuthSetting.UserAndTrack))
+                    Case Utility.CUser.SUBITEM_BOX_OWNERNUMBER
+                        Return Utility.CUser.GetUserBoxCount(.UserName, .ServerName, m_DeviceInfo.DeviceDataB02.DeviceBox.UserBoxList, m_ParameterInfo.IsAuthTypeServer(m_DeviceInfo, False)).ToString()
+                    Case Utility.CUser.SUBITEM_BOX_LIMIT_MANAGE
+                        Return m_ParameterInfo.GetBoxLimit(.BoxNumberLimit.IsLimitOn, .BoxNumberLimit.Limit)
+                    Case Utility.CUser.SUBITEM_SCANTOUSB_LIMIT_MANAGE
+                        Return m_ParameterInfo.GetFunctionEnabled(.FunctionLimit.IsEnableScanToUsb)
+                    Case Utility.CUser.SUBITEM_ADDRESSMANUALINPUT_MANAGE
+                        Return m_ParameterInfo.GetAddressManualInputFunctionEnabled(.FunctionLimit.EnableAddressManualInput)
+                    Case Utility.CUser.SUBITEM_ENABLE_AUTHDEVICE
+                        Return m_ParameterInfo.GetFunctionEnabled(.FunctionLimit.IsEnableAuthDevice)
+                    Case Utility.CUser.SUBITEM_MOBILE_PRINT
+                        Return m_ParameterInfo.GetFunctionEnabled(.FunctionLimit.IsEnableMobilePrint)
+                    Case Utility.CUser.SUBITEM_ENABLE_WEBBROWSER
+                        Return m_ParameterInfo.GetFunctionEnabled(.FunctionLimit.IsEnableWebBrowser)
+                    Case Utility.CUser.SUBITEM_ENABLE_FILEUPLOAD
+                        Return m_ParameterInfo.GetFunctionEnabled(.FunctionLimit.IsEnableFileUpload)
+                    Case Utility.CUser.SUBITEM_ENABLE_FILEDOWNLOAD
+                        Return m_ParameterInfo.GetFunctionEnabled(.FunctionLimit.IsEnableFileDownload)
+                    Case Utility.CUser.SUBITEM_ENABLE_USBTOBOX
+                        Return m_ParameterInfo.GetFunctionEnabled(.FunctionLimit.IsEnableUsbRead)
+                    Case Utility.CUser.SUBITEM_ACCOUNT_STOP
+                        Return If(.AccountStop = "On", m_ParameterInfo(.AccountStop), m_ParameterInfo.AccountNonStop(.AccountStop))
+                    Case Else
+                        Return ""
+                End Select
+            End With
+        End Function
 
         Public Sub SetButtonsEnabled()
             btnEdit_AcsD.Enabled = lstUser.SelectedItems.Count = 1
