@@ -51,7 +51,7 @@ Namespace GUI.MdiChild.AddressSetting
                 item.SubItems.Add(objAbbr.Name)
                 item.SubItems.Add(m_ParameterInfo.GetSendModeNameSpeedDial(objAbbr.SendConfiguration.AddressInfo.SendMode))
                 item.SubItems.Add(m_ParameterInfo.GetAddressPhone(objAbbr.SendConfiguration.AddressInfo, Nothing, Nothing))
-                item.SubItems.Add(objAbbr.WellUse)
+                item.SubItems.Add(m_ParameterInfo.GetWellUse(objAbbr.IsWellUse))
                 item.SubItems.Add(objAbbr.SearchKey)
                 lstAbbr.Items.Add(item)
             Next

@@ -23,7 +23,7 @@ Namespace GUI.Setting.Authentication.AuthServer
     Public Class FSelectMode
         Inherits Form
 
-        Private cmbType As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Left = 12, .Top = 12, .Width = 260}
+        Private cmbType As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Left = 126, .Top = 12, .Width = 150}
 
         Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DeviceInfo)
 #If ICARUSPH10PLUGIN Then
@@ -38,6 +38,8 @@ Namespace GUI.Setting.Authentication.AuthServer
             AddHandler cmbType.Format, Sub(sender As Object, e As ListControlConvertEventArgs) e.Value = Library.CResource.GetResource("ServerType_" & CStr(e.ListItem), "", "")
             Me.Name = "FSelectMode"
             Me.Text = _ParameterInfo.MessageBoxTitle
+            ' The choice labelled as the page's column, as the editors' fields are.
+            Me.Controls.Add(New Label With {.Text = Library.CResource.GetResource("ListColumn_ServerType", "", ""), .Left = 12, .Top = 15, .Width = 110})
             Me.Controls.Add(cmbType)
             AddButtons(Me, 48)
         End Sub
@@ -76,13 +78,15 @@ Namespace GUI.Setting.Authentication.AuthServer
         Private myEditAuthenticationServerInfo As ServerInfo
         Private myOriginalAuthenticationServerInfo As ServerInfo
         Private myFields As New List(Of KeyValuePair(Of TextBox, Action(Of ServerInfo, String)))
-        Private lblNumber As New Label With {.Name = "lblNumber", .Left = 12, .Top = 12, .AutoSize = True}
+        Private lblNumber As New Label With {.Name = "lblNumber", .Left = 126, .Top = 12, .AutoSize = True}
 
         Protected Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DeviceInfo)
             myParameterInfo = _ParameterInfo
             myDeviceInfo = _DeviceInfo
             Me.Name = Me.GetType().Name
             Me.Text = _ParameterInfo.MessageBoxTitle
+            ' The number beside its caption (No.), as 169's editor shows it.
+            Me.Controls.Add(New Label With {.Text = Library.CResource.GetResource("ListColumn_No", "", ""), .Left = 12, .Top = 12, .Width = 110})
             Me.Controls.Add(lblNumber)
             AddField("ServerName", Function(o) o.ServerName, Sub(o, v) o.ServerName = v)
             AddFields()

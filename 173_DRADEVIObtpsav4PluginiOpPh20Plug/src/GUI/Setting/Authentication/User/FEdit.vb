@@ -40,7 +40,7 @@ Namespace GUI.Setting.Authentication.User
     ''' <summary>
     ''' The user editor: the user's name, password, mail address, account track and permitted
     ''' functions, through the parts' own controls. For several users at once (single mode off) the
-    ''' name is not edited, and a field the users differ in is edited once its Edit box is ticked:
+    ''' name is neither shown nor edited, and a field the users differ in is edited once its Edit box is ticked:
     ''' the controls leave in EditState what the page moves to each user. OK keeps the edit in
     ''' EditUserInfo.
     ''' </summary>
@@ -150,7 +150,7 @@ Namespace GUI.Setting.Authentication.User
             Set(ByVal value As MfpData.Device.UserAuth.CUserInfo)
                 myEditUserInfo = value
                 With value.AuthUserSetting
-                    txtUserName.Text = .UserName
+                    If mySingle Then txtUserName.Text = .UserName
                     uctlPassword.SetData(.Password, myPassword)
                     uctlMailAddress.SetData(.Address, myMailAddress)
                     uctlTrack.InitCombo(TrackInfoCollection)
