@@ -329,6 +329,8 @@ Public Class Plugin173Tests
         Dim copy As Boolean = bob.AuthUserSetting.FunctionLimit.IsEnableCopy
         Dim userView As Form = ShowFunction(view, CiOpPh20PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
         Dim users As ListView = Find(Of ListView)(userView, "lstUser")
+        ' The page selects its first user (alice) on showing: bob alone is edited.
+        users.SelectedItems.Clear()
         users.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "bob").Selected = True
         ' The user types bob a mail address longer than the editor's designer allows (19), gives him the track Office, and clicks Copy in the permitted functions.
         Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(userView, "btnEdit_AcsD").PerformClick(),
@@ -347,6 +349,26 @@ Public Class Plugin173Tests
             Assert.Equal("Office", .TrackName)
             Assert.Equal(Not copy, .FunctionLimit.IsEnableCopy)
             Assert.Equal("bob-pass", .Password)
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub UserGivenAnAddressOnThePageKeepsTheTrackTheDeviceReportsWhenWritten()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim userView As Form = ShowFunction(view, CiOpPh20PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Find(Of ListView)(userView, "lstUser").Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "alice").Selected = True
+        Dim shown As Object = Nothing
+        Answering(Sub() Find(Of Button)(userView, "btnEdit_AcsD").PerformClick(),
+                  Sub(dialog)
+                      shown = Find(Of ComboBox)(Find(Of GUI.Setting.Authentication.UserControl.UCtlListSelect)(dialog, "uctlTrack"), "cmbData").SelectedValue
+                      TypeText(Find(Of GUI.Setting.Authentication.UserControl.UCtlInputText)(dialog, "uctlMailAddress").Controls("txtData").Controls("txtData"), "alice@example.com")
+                  End Sub)
+        Assert.Equal("Office", shown)
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        With Open(NewPlugin()).TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Single(Function(u) u.AuthUserSetting.UserName = "alice").AuthUserSetting
+            Assert.Equal("alice@example.com", .Address)
+            Assert.Equal("Office", .TrackName)
         End With
     End Sub
 
