@@ -152,7 +152,7 @@ Namespace GUI.Setting.Authentication.Track
             Return CResource.GetResource("GUI.Setting.Authentication.Track.FEdit." & strName, "", "")
         End Function
 
-#If V6FAMILY Then
+#If V6FAMILY OrElse IT5PH33PLUGIN Then
         ''' <summary>A function's or pattern's list: its values, each shown by its text (the editor's "cmb" and the value); the user editor's function lists too.</summary>
         Friend Shared Sub InitList(ByVal uctl As UserControl.UCtlListSelect, ByVal objToolTip As ToolTip, ByVal strLabel As String, ByVal ParamArray strValues() As String)
             Dim objList As New DRADEVIO.bt.psa.v2.Library.Combo.CComboBoxListItemCollection

@@ -33,8 +33,8 @@ Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
 #End If
-' The V6 and V7 users (176, 171, 170, 035) hold their copy, scan, fax, print and PC send permissions in three ways.
-#Const V6FAMILY = IT5PH42PLUGIN OrElse ICARUSPH10PLUGIN OrElse PELMEDOR OrElse DENEBRENNEVOPH10PLUGIN
+' The V6 and V7 users (176, 174, 171, 170, 035) hold their copy, scan, fax, print and PC send permissions in three ways.
+#Const V6FAMILY = IT5PH42PLUGIN OrElse IT5PH33PLUGIN OrElse ICARUSPH10PLUGIN OrElse PELMEDOR OrElse DENEBRENNEVOPH10PLUGIN
 
 Namespace GUI.Setting.Authentication.User
     ''' <summary>
