@@ -181,6 +181,33 @@ Public Class Plugin001Tests
     End Sub
 
     <Fact>
+    Public Sub FreeSpeedDialsSendModeOffersNoFaxOnADeviceWithoutFax()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim abbrView As Form = ShowFunction(view, CAmrPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        ' A free number (the stand-in holds 1 to 3, its model no fax) first asks its send mode, then the editor shows that mode's page.
+        Dim list As ListView = Find(Of ListView)(abbrView, "lstDial")
+        list.SelectedItems.Clear()
+        list.Items(3).Selected = True
+        Dim offered As New List(Of String)
+        Assert.Equal({"FSelectMode", "FSingleEdit"}, Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(),
+                                                              Sub(dialog)
+                                                                  If dialog.Name = "FSelectMode" Then
+                                                                      offered.AddRange(From name In {"rdoEmail_Acs", "rdoFax_Acs"} Where Find(Of RadioButton)(dialog, name).Enabled)
+                                                                      Find(Of RadioButton)(dialog, "rdoEmail_Acs").Checked = True
+                                                                  Else
+                                                                      Find(Of TextBox)(dialog, "txtName").Text = "Lab mail"
+                                                                      Assert.Single(dialog.Controls.Find("txtAddress", True)).Text = "lab@example.com"
+                                                                  End If
+                                                              End Sub))
+        Assert.Equal({"rdoEmail_Acs"}, offered)
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim abbrs As CAbbrCollection = Open(NewPlugin()).TargetDevice.DeviceData.Address.AbbrCollection
+        Assert.Equal({"Sales", "Support", "Accounts", "Lab mail"}, Registered(abbrs))
+        Assert.Equal("lab@example.com", abbrs(3).SendConfiguration.AddressInfo.EmailMode.ToInfo)
+    End Sub
+
+    <Fact>
     Public Sub LocalFileSavedAndOpenedAgainGivesTheSameData()
         Dim plugin As CAmrPh10Plugin = NewPlugin()
         Dim view As FDeviceView = Open(plugin)

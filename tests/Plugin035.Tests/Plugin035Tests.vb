@@ -219,6 +219,8 @@ Public Class Plugin035Tests
         Dim dials As ListView = Find(Of ListView)(abbrView, "lstDial")
         ' Two free numbers (the stand-in holds 1 to 3): each first asks its send mode, then the speed-dial
         ' editor shows that mode's destination page, where the user names it and types the destination.
+        ' The send mode offers what the device supports: the stand-in's model reports fax as one with fax does.
+        view.TargetDevice.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SupportFunction.IsSupportFax = True
         For Each entry In {New With {.Index = 3, .Mode = "Email", .Name = "Lab mail", .Box = "txtAddress", .Value = "lab@example.com"},
                            New With {.Index = 4, .Mode = "Fax", .Name = "Lab fax", .Box = "txtNumber", .Value = "0123456789"}}
             dials.SelectedItems.Clear()
@@ -226,8 +228,7 @@ Public Class Plugin035Tests
             Assert.Equal({"FSelectMode", "FSingleEdit"}, Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(),
                                                                   Sub(dialog)
                                                                       If dialog.Name = "FSelectMode" Then
-                                                                          Dim modes As ComboBox = Find(Of ComboBox)(dialog, "cmbSendMode")
-                                                                          modes.SelectedItem = Assert.Single(modes.Items.Cast(Of String), Function(m) m = entry.Mode)
+                                                                          Find(Of RadioButton)(dialog, "rdo" & entry.Mode & "_Acs").Checked = True
                                                                       Else
                                                                           Find(Of TextBox)(dialog, "txtName").Text = entry.Name
                                                                           Assert.Single(dialog.Controls.Find(entry.Box, True)).Text = entry.Value

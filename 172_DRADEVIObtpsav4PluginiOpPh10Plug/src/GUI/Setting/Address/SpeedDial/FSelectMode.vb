@@ -1,4 +1,4 @@
-' 172's speed-dial mode choice, compiled by 173 (IOPPH20PLUGIN: V3.4's data), 174 (IT5PH33PLUGIN: V6.7's), 038 (GARTALIA: V4.2's), 176 (IT5PH42PLUGIN: V6.1.3's) and 171 (ICARUSPH10PLUGIN: V6.5's) too.
+' 172's speed-dial mode choice, compiled by 173 (IOPPH20PLUGIN: V3.4's data), 174 (IT5PH33PLUGIN: V6.7's), 038 (GARTALIA: V4.2's), 176 (IT5PH42PLUGIN: V6.1.3's), 171 (ICARUSPH10PLUGIN: V6.5's), 001 (AMRPH10PLUGIN: V4.1's) and 035 (DENEBRENNEVOPH10PLUGIN: V7.1's) too.
 #If IOPPH20PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV34
 Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.Setting.Address
@@ -14,6 +14,12 @@ Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.GUI.Setting.Address
 #ElseIf ICARUSPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV65
 Imports DRADEVIO.bt.psa.v4.Plugin.IcarusPh10Plugin.GUI.Setting.Address
+#ElseIf AMRPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV41
+Imports DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.GUI.Setting.Address
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV71
+Imports DRADEVIO.bt.psa.v4.Plugin.DenebRENNEVOPh10Plugin.GUI.Setting.Address
 #Else
 Imports DRADEVIO.bt.psa.V4.DataObjectV40
 Imports DRADEVIO.bt.psa.V4.Plugin.iOpPh10Plugin.GUI.Setting.Address
@@ -48,6 +54,12 @@ Public Class FSelectMode
         Call myInit(_ParameterInfo, _DeviceInfo)
 
     End Sub
+
+#If DENEBRENNEVOPH10PLUGIN Then
+    Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As CDevice, ByVal _IsVLANCall As Boolean)
+        Me.New(_ParameterInfo, _DeviceInfo)
+    End Sub
+#End If
 
 #Region "Init"
 

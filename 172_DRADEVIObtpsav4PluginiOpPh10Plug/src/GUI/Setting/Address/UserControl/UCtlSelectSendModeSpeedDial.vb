@@ -1,4 +1,4 @@
-' 172's speed-dial send-mode choice, compiled by 173 (IOPPH20PLUGIN, V3.4), 174 (IT5PH33PLUGIN, V6.7), 038 (GARTALIA, V4.2), 176 (IT5PH42PLUGIN, V6.1.3) and 171 (ICARUSPH10PLUGIN, V6.5) too: MfpData is the device data.
+' 172's speed-dial send-mode choice, compiled by 173 (IOPPH20PLUGIN, V3.4), 174 (IT5PH33PLUGIN, V6.7), 038 (GARTALIA, V4.2), 176 (IT5PH42PLUGIN, V6.1.3), 171 (ICARUSPH10PLUGIN, V6.5), 001 (AMRPH10PLUGIN, V4.1) and 035 (DENEBRENNEVOPH10PLUGIN, V7.1) too: MfpData is the device data.
 #If IOPPH20PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV34
 #ElseIf IT5PH33PLUGIN Then
@@ -9,6 +9,10 @@ Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV42
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV613
 #ElseIf ICARUSPH10PLUGIN Then
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV65
+#ElseIf AMRPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV41
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
+Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV71
 #Else
 Imports MfpData = DRADEVIO.bt.psa.v4.DataObjectV40
 #End If

@@ -12,6 +12,8 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter
 Imports DRADEVIO.bt.psa.v4.DataObjectV613.Device.Address.Parameter
 #ElseIf ICARUSPH10PLUGIN Then
 Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address.Parameter
+#ElseIf DENEBRENNEVOPH10PLUGIN Then
+Imports DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.Parameter
 #Else
 Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.Parameter
 #End If
