@@ -130,7 +130,8 @@ Public Class Plugin173Tests
         list.Items(1).Selected = True
         Assert.Equal({"FSingleEdit"}, Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(),
                                                 Sub(dialog) Find(Of TextBox)(dialog, "txtName").Text = "Service desk"))
-        Assert.Equal({"", "Update", ""}, list.Items.Cast(Of ListViewItem).Take(3).Select(Function(i) i.SubItems(0).Text))
+        ' A registered entry reads Registered, a free one (4) nothing.
+        Assert.Equal({"Registered", "Update", "Registered", ""}, list.Items.Cast(Of ListViewItem).Take(4).Select(Function(i) i.SubItems(0).Text))
         Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
 
         Dim reopened As FDeviceView = Open(NewPlugin())

@@ -338,10 +338,10 @@ Partial Public Class CParameterInfo
                 Return Me.myEditModeString(2)
 
             ' No edit state shows an empty status rather than a text from the table.
-            Case DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObject.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 Return ""
 
-            Case DataObject.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
                 Return Me.myEditModeString(4)
 
             Case DataObject.Device.Common.CEnumDefine.EEditFlag.OnError
