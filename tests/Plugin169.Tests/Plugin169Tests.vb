@@ -473,6 +473,40 @@ Public Class Plugin169Tests
     End Sub
 
     <Fact>
+    Public Sub ProgramKeyGivenASpeedDialOnThePageIsWrittenAndReadBack()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim keyView As Form = ShowFunction(view, CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AddressProgramType, "MfpProgramKeySetting")
+        Dim keys As ListView = Find(Of ListView)(keyView, "lstProgramKey")
+        keys.SelectedItems.Clear()
+        keys.Items(2).Selected = True
+        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(keys, {New MouseEventArgs(MouseButtons.Left, 1, 4, 4, 0)})
+        ' A free key of kind speed dial: its editor shows the speed-dial page (with its send-mode
+        ' icon), where the user browses the address book and picks Support.
+        Dim shown As String = Nothing
+        Assert.Equal({"FSelectMode", "FSingleEdit"}, Answering(Sub() Find(Of Button)(keyView, "btnEdit_AcsD").PerformClick(),
+                                                              Sub(dialog)
+                                                                  If dialog.Name = "FSelectMode" Then
+                                                                      Find(Of RadioButton)(dialog, "rdoSpeedDial_Acs").Checked = True
+                                                                  Else
+                                                                      Dim page As GUI.Setting.Address.UserControl.UCtlSelectDial = Find(Of GUI.Setting.Address.UserControl.UCtlSelectDial)(dialog, "ctlAbbr")
+                                                                      page.Refresh()
+                                                                      Find(Of GUI.UserComponent.PsaInputText)(dialog, "txtName").Text = "Support dial"
+                                                                      Answering(Sub() Find(Of Button)(page, "btnBrowse_AcsD").PerformClick(),
+                                                                                Sub(list) Find(Of ListView)(list, "lstSelect").Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(2).Text = "Support").Selected = True)
+                                                                      shown = Find(Of TextBox)(page, "lblAbbrName").Text
+                                                                  End If
+                                                              End Sub))
+        Assert.Equal("Support", shown)
+        Assert.Equal("Support dial", keys.Items(2).SubItems(2).Text)
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim key As CProgramKey = Open(NewPlugin()).TargetDevice.DeviceData.Address.ProgramKeyCollection(2)
+        Assert.Equal("Support dial", key.Name)
+        Assert.Equal(CEnumDefine.SendModeType.Abbr, key.WhatIsMySendMode())
+        Assert.Equal("0002", key.SendConfiguration.AddressInfo.DispAbbrNo)
+    End Sub
+
+    <Fact>
     Public Sub PrefixAndSuffixEditedOnTheirPageAreWrittenAndReadBack()
         Dim view As FDeviceView = Open(NewPlugin())
         Dim prefixView As Form = ShowFunction(view, CGsMiOpPh10PluginTypes.FunctionTreeNodeType.AddressPrefixSuffixType, "MfpPrefixSuffixSetting")
