@@ -456,6 +456,42 @@ Public Class Plugin170Tests
     End Sub
 
     <Fact>
+    Public Sub ProgramKeyGivenASpeedDialOnThePageIsWrittenAndReadBack()
+        ' The page's picker lists SMB, FTP, fax and box speed dials only: Support is made an SMB one.
+        Dim data As New Xml.XmlDocument
+        data.Load(Path.Combine(m_Folder, "device.xml"))
+        data.SelectSingleNode("//*[local-name()='Abbr'][*[local-name()='AbbrNo']='2']//*[local-name()='AddressInfo']").InnerXml = "<SendMode>Smb</SendMode><SmbMode><Host>fileserver</Host><User>scanner</User><Password>secret</Password><Folder>scans</Folder></SmbMode>"
+        data.Save(Path.Combine(m_Folder, "device.xml"))
+        m_Device.Stop()
+        m_Device = New OpenApiDevice.DeviceServer(Path.Combine(m_Folder, "device.xml"))
+        m_Device.Start(0)
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim page As Form = ShowFunction(view, CPelmeDorTypes.FunctionTreeNodeType.AddressProgramType, "MfpProgramKeySetting")
+        Dim list As ListView = Find(Of ListView)(page, "lstProgramKey")
+        list.SelectedItems.Clear()
+        list.Items(0).Selected = True
+        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+        ' A free key of kind speed dial: the user names it, browses the address book and picks Support.
+        Assert.Equal({"FSelectMode", "FSingleEdit"}, Answering(Sub() Find(Of Button)(page, "btnEdit_AcsD").PerformClick(),
+                                                              Sub(dialog)
+                                                                  If dialog.Name = "FSelectMode" Then
+                                                                      Find(Of RadioButton)(dialog, "rdoAbbr_Acs").Checked = True
+                                                                  Else
+                                                                      Dim dial As GUI.Setting.Address.UserControl.UCtlSelectDial = Find(Of GUI.Setting.Address.UserControl.UCtlSelectDial)(dialog, "ctlAbbr")
+                                                                      Find(Of GUI.UserComponent.PsaInputText)(dialog, "txtName").Text = "Support dial"
+                                                                      Answering(Sub() Find(Of Button)(dial, "btnBrowse_AcsD").PerformClick(),
+                                                                                Sub(picker) Find(Of ListView)(picker, "lstSelect").Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(2).Text = "Support").Selected = True)
+                                                                  End If
+                                                              End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim key As CProgramKey = Open(NewPlugin()).TargetDevice.DeviceData.Address.ProgramKeyCollection(0)
+        Assert.Equal("Support dial", key.Name)
+        Assert.Equal(CEnumDefine.SendModeType.Abbr, key.WhatIsMySendMode())
+        Assert.Equal("0002", key.SendConfiguration.AddressInfo.DispAbbrNo)
+    End Sub
+
+    <Fact>
     Public Sub TitleEditedOnItsPageIsWrittenAndReadBack()
         Dim view As FDeviceView = Open(NewPlugin())
         Dim page As Form = ShowFunction(view, CPelmeDorTypes.FunctionTreeNodeType.AddressTitleType, "MfpTitleSetting")

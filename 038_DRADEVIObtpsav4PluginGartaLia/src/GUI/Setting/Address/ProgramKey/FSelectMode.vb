@@ -62,8 +62,9 @@ Namespace GUI.Setting.Address.ProgramKey
             Return "Scan"
         End Function
 
-        ''' <summary>Whether the device offers a send mode, on the second network (VLAN) by its own settings.</summary>
+        ''' <summary>Whether the device offers a send mode, on the second network (VLAN) by its own settings; speed dial and group always.</summary>
         Private Function IsEnableSendMode(ByVal strSendMode As String) As Boolean
+            If strSendMode = "Abbr" OrElse strSendMode = "GroupAbbr" Then Return True
 #If IT5PH42PLUGIN Or DENEBRENNEVOPH10PLUGIN Then
             If myIsVLANCall Then
                 Return myParameterInfo.IsEnableSendModeVLAN(GetSendGroup(strSendMode), strSendMode, myDeviceInfo, EditProgramKey)
