@@ -41,7 +41,7 @@ Namespace GUI.Setting.Authentication.Track
     ''' The account-track editor: the track's ID and name, password, track information, permitted
     ''' functions (colour and black-and-white print, colour send), its output limits with the
     ''' counter clear, and its box limit, through the parts' own controls. For several tracks at
-    ''' once (single mode off) the ID and name are not edited, and a field the tracks differ in is
+    ''' once (single mode off) the ID and name are neither shown nor edited, and a field the tracks differ in is
     ''' edited once its Edit box is ticked: the controls leave in EditState what the page moves to
     ''' each track. OK keeps the edit in EditTrackInfo.
     ''' </summary>
@@ -177,8 +177,10 @@ Namespace GUI.Setting.Authentication.Track
             End Get
             Set(ByVal value As MfpData.Device.UserAuth.CTrackInfo)
                 myEditTrackInfo = value
-                txtTrackID.Text = value.TrackSetting.TrackID
-                txtTrackName.Text = value.TrackSetting.TrackName
+                If mySingle Then
+                    txtTrackID.Text = value.TrackSetting.TrackID
+                    txtTrackName.Text = value.TrackSetting.TrackName
+                End If
             End Set
         End Property
 
