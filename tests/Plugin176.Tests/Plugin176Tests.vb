@@ -269,6 +269,30 @@ Public Class Plugin176Tests
     End Sub
 
     <Fact>
+    Public Sub FreeSpeedDialOfSendModeBoxGivenItsBoxIsWrittenAndReadBack()
+        ' A device with a hard disk, which keeps boxes: a free number made a Box entry shows the box choice.
+        WithTracks(withHdd:=True)
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim abbrView As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Find(Of ListView)(abbrView, "lstAbbr").Items(3).Selected = True
+        Assert.Equal({"FSelectMode", "FSingleEdit"}, Answering(Sub() Find(Of Button)(abbrView, "btnEdit_AcsD").PerformClick(),
+                                                              Sub(dialog)
+                                                                  If dialog.Name = "FSelectMode" Then
+                                                                      Find(Of RadioButton)(dialog, "rdoBox_Acs").Checked = True
+                                                                  Else
+                                                                      Find(Of TextBox)(dialog, "txtName").Text = "Scan box"
+                                                                      Assert.Single(Find(Of GUI.Setting.Address.UserControl.UCtlSelectBox)(dialog, "ctlBox").Controls.Find("txtBoxID", True)).Text = "7"
+                                                                  End If
+                                                              End Sub))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim abbr As CAbbr = Open(NewPlugin()).TargetDevice.DeviceData.Address.AbbrCollection(3)
+        Assert.Equal("Scan box", abbr.Name)
+        Assert.Equal("Box", abbr.SendConfiguration.AddressInfo.SendMode)
+        Assert.Equal("7", abbr.SendConfiguration.AddressInfo.BoxMode.BoxID)
+    End Sub
+
+    <Fact>
     Public Sub UserAndTrackAddedFromTemplatesAreWritten()
         ' The program's templates (Systemdata\Template\Template.xml beside the data folder): the
         ' second user template limits the total prints to 500.

@@ -63,6 +63,7 @@ Namespace GUI.Setting.Address.SpeedDial
         Friend ctlFtp As UserControl.UCtlFtp
         Friend ctlWebDav As UserControl.UCtlWebDav
         Friend ctlIfax As UserControl.UCtlIfax
+        Friend ctlBox As UserControl.UCtlSelectBox
 #If DENEBRENNEVOPH10PLUGIN Or AMRPH10PLUGIN Or MITALIOPLUGIN Or IOPPH10PLUGIN Or IT5PH33PLUGIN Then
         Friend ctlIpAddFax As UserControl.UCtlIPAddressFax
         Friend ctlSipFax As UserControl.UCtlSipFax
@@ -157,6 +158,11 @@ Namespace GUI.Setting.Address.SpeedDial
                         ctlIfax.InitControl(objDefine.IfaxMode, lblNecessary, ToolTip1)
                         ctlIfax.ObjectToGUI(.IfaxMode, myEditAbbr.FaxConfiguration.IfaxMode.Capability)
                         objPage = ctlIfax
+                    Case MfpData.Device.Common.CEnumDefine.SendModeType.Box
+                        ctlBox = New UserControl.UCtlSelectBox
+                        ctlBox.InitControl(objDefine.BoxMode, ToolTip1, UserControl.FSelectList.DataType.SelectBoxFromProgram, myDeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Security)
+                        ctlBox.ObjectToGUI(.BoxMode)
+                        objPage = ctlBox
 #If DENEBRENNEVOPH10PLUGIN Or AMRPH10PLUGIN Or MITALIOPLUGIN Or IOPPH10PLUGIN Or IT5PH33PLUGIN Then
                     Case MfpData.Device.Common.CEnumDefine.SendModeType.IPAddressFax
                         ctlIpAddFax = New UserControl.UCtlIPAddressFax
@@ -197,6 +203,8 @@ Namespace GUI.Setting.Address.SpeedDial
                         ctlWebDav.GUIToObject(.WebDavMode)
                     Case MfpData.Device.Common.CEnumDefine.SendModeType.Ifax
                         ctlIfax.GUIToObject(.IfaxMode, myEditAbbr.FaxConfiguration.IfaxMode.Capability)
+                    Case MfpData.Device.Common.CEnumDefine.SendModeType.Box
+                        ctlBox.GUIToObject(.BoxMode)
 #If DENEBRENNEVOPH10PLUGIN Or AMRPH10PLUGIN Or MITALIOPLUGIN Or IOPPH10PLUGIN Or IT5PH33PLUGIN Then
                     Case MfpData.Device.Common.CEnumDefine.SendModeType.IPAddressFax
                         ctlIpAddFax.GUIToObject(.IPAddressFaxMode)
