@@ -36,7 +36,9 @@
 ' with StartFlag On and ReportInfo Enable On the kept packages are reported to the PC
 ' (DevRptSetPackageDataStatus and DevRptSetPackageDataResult each, then a Result with FileID 9999).
 ' ChangeUserBoxOwner gives a kept box (by its BoxID) the owner it names. A user of UserType Public sent
-' without its number (as the SdkLibs send the public user) changes the kept public user.
+' without its number (as the SdkLibs send the public user) changes the kept public user. A user sent
+' with TargetTrackType TrackName is linked to the track of that name (its TrackID), and a track set
+' under a new name gives it to the users linked to it.
 
 Imports System.Text.RegularExpressions
 
@@ -324,6 +326,12 @@ Public Class DeviceState
                         key.InnerText = TextOf(kept, keyName)
                     End If
                 End If
+                Dim track As XmlNode = m_Items.SelectNodes("*[@List='Track']/*").Cast(Of XmlNode)().FirstOrDefault(Function(t) TextOf(t, "TrackName") = TextOf(copy, "TrackName"))
+                If TextOf(copy, "TargetTrackType") = "TrackName" AndAlso track IsNot Nothing Then
+                    ' A user written by its track's name is linked to that track, by its number.
+                    Dim trackId As XmlNode = If(copy.SelectSingleNode("*[local-name()='TrackID']"), copy.InsertBefore(m_Data.CreateElement("TrackID"), copy.SelectSingleNode("*[local-name()='TrackName']")))
+                    trackId.InnerText = TextOf(track, "TrackID")
+                End If
                 reply.Content.Add(MakeElement(keyName, TextOf(copy, keyName)))
                 Dim existing As XmlNode = FindEntry(group, keyName, TextOf(copy, keyName))
                 If existing Is Nothing Then
@@ -340,6 +348,12 @@ Public Class DeviceState
                         End If
                     Next
                     group.ReplaceChild(copy, existing)
+                End If
+                If group.GetAttribute("List") = "Track" Then
+                    ' The users linked to a track report it under its name as it now stands.
+                    For Each userTrack As XmlNode In m_Data.SelectNodes("/Device/*/*[@List='AuthUserSetting']/*[*[local-name()='TrackID']='" & TextOf(copy, keyName) & "']/*[local-name()='TrackName']")
+                        userTrack.InnerText = TextOf(copy, "TrackName")
+                    Next
                 End If
             Next
             Return reply

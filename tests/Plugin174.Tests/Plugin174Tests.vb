@@ -325,6 +325,27 @@ Public Class Plugin174Tests
     End Sub
 
     <Fact>
+    Public Sub UserOfATrackRenamedAndWrittenReadsItsNewNameAndTheWindowCanWrite()
+        WithTracks()
+        Dim rename As Action(Of FDeviceView, String, String) =
+            Sub(window, name, newName)
+                Dim trackView As Form = ShowFunction(window, CIT5Ph33PluginTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
+                Find(Of ListView)(trackView, "lstTrack").Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = name).Selected = True
+                Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(trackView, "btnEdit_AcsD").PerformClick(),
+                                                  Sub(dialog) Find(Of TextBox)(dialog, "txtTrackName").Text = newName))
+            End Sub
+        Dim view As FDeviceView = Open(NewPlugin())
+        rename(view, "Lab", "Lab2")
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        ' bob's track reads under its new name, and the window, with no user in error, can write an edit again.
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal("Lab2", reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Single(Function(u) u.AuthUserSetting.UserName = "bob").AuthUserSetting.TrackName)
+        rename(reopened, "Lab2", "Lab3")
+        Assert.True(Find(Of Button)(reopened, "btnWrite_AcsD").Enabled)
+    End Sub
+
+    <Fact>
     Public Sub SpeedDialsOfAnOldDeviceAreAddedToTheFreeNumbersAndWritten()
         ' The old device (stubs/OldDeviceImport): a PI3502 at 127.0.0.1 whose export holds two entries.
         Dim oldDevices As String = Path.Combine(m_Folder, "old")
