@@ -192,6 +192,31 @@ Public Class Plugin037Tests
         Assert.Equal({"Office", "Lab"}, reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Where(Function(t) t.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(t) t.TrackSetting.TrackName))
     End Sub
 
+    <Fact>
+    Public Sub UserGivenAnAddressKeepsItsTrackGivenNewInformationInTheSameWrite()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim trackView As Form = ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
+        Dim tracks As ListView = Find(Of ListView)(trackView, "lstTrack")
+        tracks.SelectedItems.Clear()
+        tracks.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "Office").Selected = True
+        Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(trackView, "btnEdit_AcsD").PerformClick(),
+                                          Sub(dialog) Find(Of GUI.Setting.Authentication.UserControl.UCtlInputText)(dialog, "uctlTrackInfo").Controls("txtData").Text = "Second floor"))
+        Dim userView As Form = ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting")
+        Dim users As ListView = Find(Of ListView)(userView, "lstUser")
+        users.SelectedItems.Clear()
+        users.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "alice").Selected = True
+        Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(userView, "btnEdit_AcsD").PerformClick(),
+                                          Sub(dialog) TypeText(Find(Of GUI.Setting.Authentication.UserControl.UCtlInputText)(dialog, "uctlMailAddress").Controls("txtData"), "alice@example.com")))
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.Equal("Second floor", reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Single(Function(t) t.TrackSetting.TrackName = "Office").TrackSetting.TrackInfo)
+        With reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Single(Function(u) u.AuthUserSetting.UserName = "alice").AuthUserSetting
+            Assert.Equal("alice@example.com", .Address)
+            Assert.Equal("Office", .TrackName)
+        End With
+    End Sub
+
     ''' <summary>Answers the backup's file dialog with the file and its key prompt with the key (twice where the export asks it).</summary>
     Private Shared Sub ChooseBackup(ByVal dialog As Form, ByVal fileName As String, ByVal key As String)
         Dim owner As Reflection.FieldInfo = dialog.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)

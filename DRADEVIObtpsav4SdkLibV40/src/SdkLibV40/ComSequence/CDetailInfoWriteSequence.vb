@@ -703,7 +703,7 @@ Public Class CDetailInfoWriteSequence
 
     ''' <summary>
     ''' A user's track is looked up by name first, and by ID only when no name is given. The link is
-    ''' cleared when no track is found or the found track is flagged Modify.
+    ''' cleared when no track is found or the found track is flagged Deleted.
     ''' </summary>
     Private Sub updateLinkTrackID(ByVal userList As CUserInfoCollection, ByVal trackList As CTrackInfoCollection)
         If userList Is Nothing Then
@@ -726,7 +726,7 @@ Public Class CDetailInfoWriteSequence
             End If
 
             '部門が存在しない、または削除対象の場合はリンクを解除
-            If trackInfo Is Nothing OrElse trackInfo.EditFlag = EEditFlag.Modified Then
+            If trackInfo Is Nothing OrElse trackInfo.EditFlag = EEditFlag.Deleted Then
                 userInfo.AuthUserSetting.TrackName = ""
                 userInfo.AuthUserSetting.TrackID = ""
             End If

@@ -646,7 +646,7 @@ Namespace SdkLibV515s.ComSequence
                 If isUserAuthOn(m_targetDevice.DeviceData.Authentication.AuthSetting) Then
                     If isTrackManagementOn(m_targetDevice.DeviceData.Authentication.AuthSetting) Then
                         ' Track links are fixed before registration, so no user is registered
-                        ' pointing at a track that is missing or was edited in this run.
+                        ' pointing at a track that is missing or is to be deleted.
                         Me.updateLinkTrackID(userList, m_targetDevice.DeviceData.Authentication.TrackCollection)
                     End If
 
@@ -741,8 +741,8 @@ Namespace SdkLibV515s.ComSequence
 
         ''' <summary>
         ''' A user's track is looked up by TrackName first. TrackID is used only when the name is
-        ''' not a usable key and the ID passes isGoodId. A user keeps its link only when the track
-        ''' found is unedited; otherwise both name and ID are blanked. If either list is Nothing,
+        ''' not a usable key and the ID passes isGoodId. When no track is found, or the track found
+        ''' is flagged Deleted, both name and ID are blanked. If either list is Nothing,
         ''' users are left unchanged.
         ''' </summary>
         Private Sub updateLinkTrackID(ByVal userList As CUserInfoCollection, ByVal trackList As CTrackInfoCollection)
@@ -766,7 +766,7 @@ Namespace SdkLibV515s.ComSequence
                     trackInfo = trackList.ItemByTrackID(Convert.ToInt32(userInfo.AuthUserSetting.TrackID))
                 End If
 
-                If trackInfo Is Nothing OrElse trackInfo.EditFlag = EEditFlag.Modified Then
+                If trackInfo Is Nothing OrElse trackInfo.EditFlag = EEditFlag.Deleted Then
 
                     userInfo.AuthUserSetting.TrackName = ""
                     userInfo.AuthUserSetting.TrackID = ""

@@ -623,7 +623,7 @@ Namespace SdkLibV62.ComSequence
                 If (Me.isUserAuthOn(Me.m_targetDevice.DeviceData.Authentication.AuthSetting)) Then
 
                     If (Me.isTrackManagementOn(Me.m_targetDevice.DeviceData.Authentication.AuthSetting)) Then
-                        ' Links to tracks that are missing or only being inserted are cut before
+                        ' Links to tracks that are missing or to be deleted are cut before
                         ' the users are sent.
                         updateLinkTrackID(userList, m_targetDevice.DeviceData.Authentication.TrackCollection)
                     End If
@@ -746,9 +746,9 @@ Namespace SdkLibV62.ComSequence
                 End If
 
                 '書き込み時に存在しないユーザーなら、紐づけを切る
-                If tarTrack Is Nothing OrElse tarTrack.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended Then
+                If tarTrack Is Nothing OrElse tarTrack.EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     ' The user keeps its link only to a track that exists and is not marked
-                    ' INSERT.
+                    ' for deletion.
                     tarUser.AuthUserSetting.TrackName = ""
                     tarUser.AuthUserSetting.TrackID = ""
                 End If
