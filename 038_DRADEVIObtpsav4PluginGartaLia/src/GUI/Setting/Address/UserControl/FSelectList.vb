@@ -68,8 +68,13 @@ Namespace GUI.Setting.Address.UserControl
             For Each objColumn As ColumnHeader In objList.Columns
                 lstSelect.Columns.Add(objColumn.Text, objColumn.Width)
             Next
+            ' Rows are built anew from the texts: under Mono a cloned row keeps its sub-items' places in the hidden list and draws them there.
             For Each objItem As ListViewItem In objList.Items
-                lstSelect.Items.Add(CType(objItem.Clone(), ListViewItem))
+                Dim objRow As ListViewItem = lstSelect.Items.Add(objItem.Text)
+                For i As Integer = 1 To objItem.SubItems.Count - 1
+                    objRow.SubItems.Add(objItem.SubItems(i).Text)
+                Next
+                objRow.Tag = objItem.Tag
             Next
             CFormUtility.SetControlStyle(Me, ToolTip1)
         End Sub
