@@ -308,8 +308,8 @@ Public Class Plugin174Tests
                                           Sub(dialog)
                                               Find(Of GUI.Setting.Authentication.UserControl.UCtlInputText)(dialog, "uctlPassword").Controls("txtData").Text = "bob-2026"
                                               Find(Of GUI.Setting.Authentication.UserControl.UCtlInputText)(dialog, "uctlMailAddress").Controls("txtData").Text = "bob@example.com"
-                                              ' His copy permission (one of the three-way ones the page lists) set to black and white only.
-                                              Find(Of ComboBox)(Find(Of GUI.Setting.Authentication.UserControl.UCtlListSelect)(dialog, "uctlCopy"), "cmbData").SelectedValue = "BlackOnly"
+                                              ' His copy permission (one of the three-way ones the page lists; black and white only on the device) set to not permitted.
+                                              Find(Of ComboBox)(Find(Of GUI.Setting.Authentication.UserControl.UCtlListSelect)(dialog, "uctlCopy"), "cmbData").SelectedValue = "Off"
                                           End Sub))
         ' The list fills each column from the entry: the user's address follows their name.
         Assert.Equal("bob@example.com", Column(list, 2)(Column(list, 1).ToList().IndexOf("bob")))
@@ -318,7 +318,7 @@ Public Class Plugin174Tests
         Dim reopened As FDeviceView = Open(NewPlugin())
         Dim users As List(Of CUserInfo) = reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).ToList()
         Assert.Equal("bob-2026", users.Single(Function(u) u.AuthUserSetting.UserName = "bob").AuthUserSetting.Password)
-        Assert.Equal("BlackOnly", users.Single(Function(u) u.AuthUserSetting.UserName = "bob").AuthUserSetting.FunctionLimit.EnableCopy2)
+        Assert.Equal("Off", users.Single(Function(u) u.AuthUserSetting.UserName = "bob").AuthUserSetting.FunctionLimit.EnableCopy2)
         Assert.Equal("carol-pass", users.Single(Function(u) u.AuthUserSetting.UserName = "carol").AuthUserSetting.Password)
         Dim reopenedList As ListView = Find(Of ListView)(ShowFunction(reopened, CIT5Ph33PluginTypes.FunctionTreeNodeType.AuthUserType, "MfpUserSetting"), "lstUser")
         Assert.Equal("bob@example.com", Column(reopenedList, 2)(Column(reopenedList, 1).ToList().IndexOf("bob")))

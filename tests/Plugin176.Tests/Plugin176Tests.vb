@@ -377,11 +377,11 @@ Public Class Plugin176Tests
         ' As a click on bob's row: the page selects its first row when it fills the list.
         list.Items(0).Selected = False
         list.Items(Column(list, 1).ToList().IndexOf("bob")).Selected = True
-        ' Renamed, and his copy permission (one of the three-way ones the page lists) set to black and white only.
+        ' Renamed, and his copy permission (one of the three-way ones the page lists; black and white only on the device) set to not permitted.
         Assert.Equal({"FEdit"}, Answering(Sub() Find(Of Button)(userView, "btnEdit_AcsD").PerformClick(),
                                           Sub(dialog)
                                               Find(Of TextBox)(dialog, "txtUserName").Text = "robert"
-                                              Find(Of ComboBox)(Find(Of GUI.Setting.Authentication.UserControl.UCtlListSelect)(dialog, "uctlCopy"), "cmbData").SelectedValue = "BlackOnly"
+                                              Find(Of ComboBox)(Find(Of GUI.Setting.Authentication.UserControl.UCtlListSelect)(dialog, "uctlCopy"), "cmbData").SelectedValue = "Off"
                                           End Sub))
         ' Both rows (as a Ctrl+click adds alice): their passwords differ, so the password is ticked for editing, and as typed goes to each.
         list.Items(Column(list, 1).ToList().IndexOf("alice")).Selected = True
@@ -397,7 +397,7 @@ Public Class Plugin176Tests
         Dim reopened As FDeviceView = Open(NewPlugin())
         Dim users As List(Of CUserInfo) = reopened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).ToList()
         Assert.Equal("shared-2026", users.Single(Function(u) u.AuthUserSetting.UserName = "robert").AuthUserSetting.Password)
-        Assert.Equal("BlackOnly", users.Single(Function(u) u.AuthUserSetting.UserName = "robert").AuthUserSetting.FunctionLimit.EnableCopy2)
+        Assert.Equal("Off", users.Single(Function(u) u.AuthUserSetting.UserName = "robert").AuthUserSetting.FunctionLimit.EnableCopy2)
         Assert.Equal("shared-2026", users.Single(Function(u) u.AuthUserSetting.UserName = "alice").AuthUserSetting.Password)
     End Sub
 
