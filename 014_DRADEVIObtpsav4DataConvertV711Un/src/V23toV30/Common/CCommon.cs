@@ -31,10 +31,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V23toV30.Common
 		/// </remarks>
 		public static bool ChengeBoolean(string strParam)
 		{
-			// Only the exact empty string returns false. Null and other text are handled by
+			// Empty or all-space text returns false. Null and other text are handled by
 			// Convert.ToBoolean, which throws FormatException on anything other than True or
 			// False.
-			if ( strParam == "" )
+			if ( strParam != null && strParam.Trim() == "" )
 			{
 				return false;
 			}
