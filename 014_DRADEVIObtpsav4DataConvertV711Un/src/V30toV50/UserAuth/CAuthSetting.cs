@@ -99,6 +99,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV50.UserAuth
 			int num = ((System.Collections.CollectionBase)source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList).Count - 1;
 			for (i = 0; i <= num; i++)
 			{
+				dest2 = null;
 				serverSetting.ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[i], ref dest2));
 			}
 			int num2 = 1;
@@ -148,7 +149,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV50.UserAuth
 			// entry "1" followed by blanks "2" to "20". For ActiveDirectory with 3 domains, num2
 			// is 5, so blanks are indexed "5" to "20". The blank indexes follow num2, not the
 			// Index values copied from the domain entries.
-			if (num2 < 20)
+			if (num2 <= 20)
 			{
 				for (i = num2; i <= 20; i++)
 				{
