@@ -52,7 +52,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV711.Address
 
             var tmpDestList = destList;
             // 移動先のカウントが、ゼロ以上の場合
-            if (intStartIndex < tmpDestList.Count - 1)
+            if (intStartIndex <= tmpDestList.Count - 1)
             {
                 // ソースの件数分ループ
                 for (int i = intStartIndex; i <= tmpDestList.Count - 1; i++)
@@ -92,7 +92,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV711.Address
                         // ソースの編集フラグが、NO、UNREGISTED、Addの場合
                         if (enumEdit == DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered || enumEdit == DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered || enumEdit == DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended)
                         {
-                            if (IsEnableSendMode(source))
+                            if (IsEnableSendMode(source) && intCount < intSize)
                             {
                                 // 変換して、移動先に詰める
                                 var TargetDest = tmpDestList[destIndex[intCount]];
