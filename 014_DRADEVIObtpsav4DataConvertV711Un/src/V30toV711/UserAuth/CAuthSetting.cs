@@ -180,7 +180,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV711.UserAuth
             }
 
             // サーバー登録情報（空欄）を充足
-            if (intCounter < 20)
+            if (intCounter <= 20)
             {
                 // The bound includes 20, so after only the primary entry (intCounter 2) this adds
                 // 19 blank slots, indexed "2" to "20".
