@@ -192,7 +192,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V31toV711.UserAuth
 
             /*Create fill List*/
             ParameterV711.CAuthenticationServerInfo destAuthInfo;
-            if ((intMem < 20))
+            if ((intMem <= 20))
             {
                 // Pads the list with blank entries indexed intMem through 20, so it ends with
                 // twenty entries. Example: an NTLM server leaves intMem at 2, so entries 2 to 20
