@@ -84,6 +84,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V31toV711.UserAuth
                     //全部を調べる
                     foreach (SourceV31.CTrackInfo srcItem in sourceList)
                     {
+                        if (nConvCount >= nMoveCount)
+                            break;
                         //何もしない、修正、新規の場合のみ変換
                         switch (srcItem.EditFlag)
                         {
@@ -91,8 +93,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V31toV711.UserAuth
                             case CommonDefineV31.EEditFlag.Modified: //修正
                             case CommonDefineV31.EEditFlag.Appended: //新規
                                 // Source items are matched in order to the recorded positions.
-                                // This needs no more convertible source items than recorded
-                                // positions, or arMove runs out of range.
+                                // Convertible source items beyond the recorded positions are
+                                // left unconverted.
                                 DestinationV711.CTrackInfo wkTrackInfo = destCollection[arMove[nConvCount]];
                                 ConvertItem(srcItem, wkTrackInfo);
                                 nConvCount++;
