@@ -64,7 +64,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.Address
             DestAbbrCollection dataDestList = destList;
 
             // 末尾の追加もしくは編集の位置を調べる
-            if (intStartIndex < dataDestList.Count - 1)
+            if (intStartIndex <= dataDestList.Count - 1)
             {
                 for (i = intStartIndex; i <= dataDestList.Count - 1; i++) //V101
                 {
@@ -92,7 +92,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.Address
                             case (int)SourceEnumDefine.EEditFlag.Deleted:
 
                                 // 送信モードでないものは送信をせず、データ件数を減らす
-                                if (IsEnableSendMode(source))
+                                if (IsEnableSendMode(source) && intResultCount < intCount)
                                 {
                                     // The nth qualifying source entry goes to the nth collected
                                     // slot. With slots {2, 5}, the first entry is written to index
