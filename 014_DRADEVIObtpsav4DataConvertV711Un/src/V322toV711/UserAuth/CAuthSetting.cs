@@ -102,10 +102,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.UserAuth
 			serverSetting.ActiveDirectoryDomainInfoList = new DRADEVIO.bt.psa.v4.DataObjectV711.Device.UserAuth.Parameter.CActiveDirectoryDomainInfoList();
 			for (index = 0; index <= lastDomainIndex; index++)
 			{
-				// The same cActiveDirectoryDomainInfo is passed by ref on every call: it is null
-				// only on the first call, so after that each call overwrites the one shared
-				// instance and the list ends up holding repeated references to it, with the values
-				// of the last domain.
+				// cActiveDirectoryDomainInfo is reset to null before each call, so every domain
+				// gets its own new instance with its own values.
+				cActiveDirectoryDomainInfo = null;
 				serverSetting.ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[index], ref cActiveDirectoryDomainInfo));
 			}
 			// nextServerIndex is the first slot number the padding loop fills; it stays 1 when
@@ -130,8 +129,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.UserAuth
 							break;
 						}
 						serverSetting.AuthenticationServerInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[index]));
-						// After n domain entries nextServerIndex is 2 + n; with 18 or more entries
-						// it reaches 20 or more and no padding is added.
+						// After n domain entries nextServerIndex is 2 + n; with 19 or more entries
+						// it passes 20 and no padding is added.
 						nextServerIndex++;
 					}
 				}
@@ -153,7 +152,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.UserAuth
 			// filled, the rest are padded with blank entries from nextServerIndex up to 20
 			// inclusive. Example: an Ntlm source fills slot 1, so nextServerIndex is 2 and 19
 			// blank entries are added.
-			if (nextServerIndex < 20)
+			if (nextServerIndex <= 20)
 			{
 				for (index = nextServerIndex; index <= 20; index++)
 				{
