@@ -31,7 +31,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.UserAuth
         /// <summary>
         /// Overwrites the destination users marked ADD or UPDATE, from intStartIndex onward, with
         /// the qualifying source users in order, and returns the count written. If intStartIndex is
-        /// at or beyond the last index, nothing happens and 0 is returned.
+        /// beyond the last index, nothing happens and 0 is returned.
         /// </summary>
         public static int MoveCollection(DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.CUserInfoCollection sourceList, ref DRADEVIO.bt.psa.v4.DataObjectV711.Device.UserAuth.CUserInfoCollection destList, int intStartIndex, DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption.CAppOption oAppOption)
         {
@@ -39,7 +39,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.UserAuth
             int intChangedCount = 0;
             int intCount = 0;
 
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex < destList.Count)
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -61,10 +61,14 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V322toV711.UserAuth
 
                 if (intChangedCount > 0)
                 {
-                    // Pairing is positional, so there must be no more NONE, ADD or UPDATE source
-                    // users than marked destination slots, or the index lookup throws.
+                    // Pairing is positional; NONE, ADD or UPDATE source users beyond the marked
+                    // destination slots are not written.
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.CUserInfo current in sourceList)
                     {
+                        if (intCount >= intChangedCount)
+                        {
+                            break;
+                        }
                         var enumVaue = current.EditFlag;
                         if ((enumVaue == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered) || (enumVaue == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended) || (enumVaue == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified))
                         {
