@@ -141,7 +141,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V32toV711.UserAuth
                             {
                                 // Only 19 domains are copied because the main server entry already
                                 // took the first slot. For example, 25 source domains give 1 + 19
-                                // = 20 server entries and nIndex ends at 20.
+                                // = 20 server entries and nIndex ends at 21.
                                 if (count >= 19)
                                 {
                                     break;
@@ -174,9 +174,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V32toV711.UserAuth
 
             // AuthenticationServerInfoListの残りを無効で埋める
             KMN.Device.UserAuth.Parameter.CAuthenticationServerInfo auth;
-            // When nIndex is already 20 nothing is padded, so the list holds the main entry plus
+            // When nIndex is already past 20 nothing is padded, so the list holds the main entry plus
             // 19 domains with no padding.
-            if (nIndex < 20)
+            if (nIndex <= 20)
             {
                 // Fills every slot from nIndex through 20 with a default entry whose Index is the
                 // slot number, so the list always ends with an entry indexed "20". With no server
