@@ -45,9 +45,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V32toV711.UserAuth
             int index = 0;
 
             KMN.Device.UserAuth.CTrackInfoCollection moveList = destList;
-            // Nothing is moved unless the start index is at least two below Count, so a start
-            // index at the last element or beyond returns 0.
-            if (intStartIndex < moveList.Count - 1)
+            // Nothing is moved unless the start index is below Count, so a start index beyond
+            // the last element returns 0.
+            if (intStartIndex <= moveList.Count - 1)
             {
                 // 異音Index取得
                 for (int i = intStartIndex; i <= moveList.Count - 1; i++)
@@ -79,11 +79,14 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V32toV711.UserAuth
                 if (count > 0)
                 {
                     // Each source entry flagged NoEdit, Add or Modify takes the next collected
-                    // slot. There must be at least as many slots as such entries, or
-                    // targetIndex[index] throws IndexOutOfRangeException. Entries with other flags
-                    // are skipped and use up no slot.
+                    // slot; once every slot is used the rest are not written. Entries with other
+                    // flags are skipped and use up no slot.
                     foreach (KM.Device.UserAuth.CTrackInfo item in sourceList)
                     {
+                        if (index >= count)
+                        {
+                            break;
+                        }
                         switch (item.EditFlag)
                         {
                             case KM.Device.Common.CEnumDefine.EEditFlag.Registered:
