@@ -67,9 +67,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V345toV711.Address
                             || eEditFlagTemp == v345dataObject.Device.Common.CEnumDefine.EEditFlag.Deleted)
                         {
                             // Every qualifying source entry consumes the next target position. If
-                            // there are more of them than targets, intChangeIndexs[intSetCount]
-                            // runs past the end of the array and throws.
-                            if (IsEnableSendMode(source))
+                            // there are more of them than targets, the extra entries are not
+                            // written.
+                            if (intSetCount < intRecordCount && IsEnableSendMode(source))
                             {
                                 var destTemp = destList[intChangeIndexs[intSetCount]];
                                 // ConvertItem fills the existing object in place because destTemp
