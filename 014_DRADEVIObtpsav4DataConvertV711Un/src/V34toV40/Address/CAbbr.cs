@@ -47,9 +47,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV40.Address
 			int j = 0; // sourceList専用カウンタ
 
 			Libjocket.Device.Address.CAbbrCollection collDest = destList;
-			// The loop body runs only when at least two slots exist from intStartIndex onward.
-			// When intStartIndex is the last index or beyond, nothing is copied and 0 is returned.
-			if ( intStartIndex < collDest.Count - 1 ) // IntStartIndexからDestListの末尾までループ
+			// The loop body runs only when at least one slot exists from intStartIndex onward.
+			// When intStartIndex is beyond the last index, nothing is copied and 0 is returned.
+			if ( intStartIndex <= collDest.Count - 1 ) // IntStartIndexからDestListの末尾までループ
 			{
 				for ( int k = intStartIndex; k <= collDest.Count - 1; k++ )
 				{
@@ -86,13 +86,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV40.Address
 							flag == Raster.Device.Common.CEnumDefine.EEditFlag.Modified ||
 							flag == Raster.Device.Common.CEnumDefine.EEditFlag.Registered )
 						{
-							if ( IsEnableSendMode( sa ) )
+							if ( IsEnableSendMode( sa ) && j < DelList.Length )
 							{
 								// Source entries are written into the free slots in order, and
-								// ConvertItem overwrites the existing object in place. j is not
-								// checked against DelList.Length, so more qualifying source
-								// entries than free slots makes DelList[j] throw
-								// IndexOutOfRangeException.
+								// ConvertItem overwrites the existing object in place. Once
+								// every free slot is used, remaining source entries are
+								// skipped.
 								Libjocket.Device.Address.CAbbr da = collDest[ DelList[ j ] ];
 								ConvertItem( sa, ref da );
 								j = j + 1;
