@@ -62,9 +62,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV711.Address
 			int[] intList = null;
 			int intIndexList = 0;
 			int intUpdateTargetNoCounter = 0;
-			// This is a strict test against Count - 1, so when intStartIndex is the last index
-			// nothing is scanned and the result is 0.
-			if (intStartIndex < destList.Count - 1)
+			// This test includes Count - 1, so when intStartIndex is the last index
+			// that slot is still scanned.
+			if (intStartIndex <= destList.Count - 1)
 			{
 				for (int x = intStartIndex; x <= destList.Count - 1; x++)
 				{
@@ -91,7 +91,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV711.Address
 						// entries are skipped.
 						if (abbr.EditFlag == DataObjectV34CEnumDefine.Modified || abbr.EditFlag == DataObjectV34CEnumDefine.Appended || abbr.EditFlag == DataObjectV34CEnumDefine.Registered)
 						{
-							if (IsEnableSendMode(abbr))
+							if (IsEnableSendMode(abbr) && intUpdateTargetNoCounter < intIndexList)
 							{
 								// Each accepted entry takes the next freed slot in order, so the
 								// counter must stay below the number of freed slots found.
