@@ -158,7 +158,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV711.UserAuth
                 }
             }
             // 20件に満たない場合は、空欄部分を作る
-            if (count < 20)
+            if (count <= 20)
             {
                 // The bound is inclusive, so the last padded index is always 20.
                 for (intIndex = count; intIndex <= 20; intIndex++)
