@@ -45,9 +45,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV711.UserAuth
             int[] intIndex = null;
             int intCount = 0;
             int intConvertCount = 0;
-            // With fewer than two entries past intStartIndex nothing is converted and 0 is
-            // returned; for example, Count 5 and start 4 gives 4 < 4, which is false.
-            if (intStartIndex < destList.Count - 1)
+            // With no entry at or past intStartIndex nothing is converted and 0 is
+            // returned; for example, Count 5 and start 5 gives 5 <= 4, which is false.
+            if (intStartIndex <= destList.Count - 1)
             { 
                 for (var i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -77,9 +77,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV711.UserAuth
                         CEnumDefine.EEditFlag editFlag = source.EditFlag;
                         if (editFlag == CEnumDefine.EEditFlag.Registered || editFlag == CEnumDefine.EEditFlag.Appended || editFlag == CEnumDefine.EEditFlag.Modified || editFlag == CEnumDefine.EEditFlag.Registered)
                         {
-                            // This relies on there being at least as many qualifying source items
-                            // as collected slots; if there are more, intIndex is indexed past its
-                            // end.
+                            // Qualifying source items beyond the number of collected slots are
+                            // not written.
+                            if (intConvertCount >= intCount)
+                            {
+                                break;
+                            }
                             ConvertItem(source, destList[intIndex[intConvertCount]]);
                             intConvertCount++;
                         }
