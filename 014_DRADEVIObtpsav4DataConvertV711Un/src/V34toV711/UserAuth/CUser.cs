@@ -46,9 +46,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV711.UserAuth
             int[] intIndex = null;
             int intCount = 0;
             int intConvertCount = 0;
-            // Nothing is converted unless at least two entries remain from intStartIndex, so the
+            // Nothing is converted unless at least one entry remains from intStartIndex, so the
             // method returns 0.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (var i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -72,9 +72,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V34toV711.UserAuth
                     {
                         CEnumDefine.EEditFlag editFlag = source.EditFlag;
                         // The k-th source user flagged None, NEW, UPDATE or REFER overwrites the
-                        // k-th collected slot, so qualifying sources must not outnumber slots.
+                        // k-th collected slot; qualifying sources beyond the slots are not written.
                         if (editFlag == CEnumDefine.EEditFlag.Registered || editFlag == CEnumDefine.EEditFlag.Appended || editFlag == CEnumDefine.EEditFlag.Modified || editFlag == CEnumDefine.EEditFlag.Registered)
                         {
+                            if (intConvertCount >= intCount)
+                            {
+                                break;
+                            }
                             ConvertItem(source, destList[intIndex[intConvertCount]], oAppOption);
                             intConvertCount++;
                         }
