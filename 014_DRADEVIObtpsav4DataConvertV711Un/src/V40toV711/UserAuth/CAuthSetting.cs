@@ -126,8 +126,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V40toV711.UserAuth
 			int cnt = source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1;
 			for (i = 0; i <= cnt; i++)
 			{
-				// The same dest_ADDomainInfo variable is passed by ref on each pass. After the
-				// first call it is non-null, so later calls write into that same object.
+				// dest_ADDomainInfo is reset to null on each pass, so every call creates a new
+				// object for its domain.
+				dest_ADDomainInfo = null;
 				dest_ServerSetting.ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[i], ref dest_ADDomainInfo));
 			}
 
@@ -173,7 +174,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V40toV711.UserAuth
 			}
 
 			// 認証サーバ情報 （未登録分）
-			if (i_Server_cnt < 20)
+			if (i_Server_cnt <= 20)
 			{
 				// Padding fills the list with empty entries whose Index runs from i_Server_cnt up
 				// to 20. i_Server_cnt is always one more than the number of entries already added.
