@@ -50,8 +50,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V40toV711.UserAuth
 
             // This uses the same two-pass, order-paired update as the user collection. Slots are
             // found from the start index onward, and the condition requires the start index to be
-            // strictly below the last index.
-            if (intStartIndex < c.Count - 1)
+            // at or below the last index.
+            if (intStartIndex <= c.Count - 1)
             {
                 for (int i = intStartIndex; i <= c.Count - 1; i++)
                 {
@@ -70,10 +70,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V40toV711.UserAuth
                 if (count > 0)
                 {
                     // Source items flagged error, new-registration or update fill the recorded
-                    // destination slots in order. Having more of them than slots would overrun the
-                    // slot array.
+                    // destination slots in order. Items beyond the slots are not written.
                     foreach (V4DataObject.CTrackInfo source in sourceList)
                     {
+                        if (index >= count)
+                        { break; }
                         switch (source.EditFlag)
                         {
                             case V4DataObjectCmnEnum.EEditFlag.Registered:
