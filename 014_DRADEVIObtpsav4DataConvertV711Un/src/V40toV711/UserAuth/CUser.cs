@@ -51,10 +51,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V40toV711.UserAuth
 
             V711DataObject.CUserInfoCollection c = destList;
 
-            // Nothing is updated unless the start index is strictly below the last index. A
-            // destination holding a single item, or a start at the last item, therefore returns
-            // zero.
-            if (intStartIndex < c.Count - 1)
+            // Nothing is updated unless the start index is at or below the last index.
+            if (intStartIndex <= c.Count - 1)
             {
                 // First pass: this records, in order, the destination indexes from the start index
                 // onward whose edit flag is new-registration or update. Only these slots may be
@@ -78,10 +76,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V40toV711.UserAuth
                     // Second pass: each source item flagged error, new-registration or update is
                     // written into the next recorded destination slot. The two lists are paired
                     // purely by order, so both must list their changed items in the same sequence.
-                    // A source with more such items than recorded slots would index past the end
-                    // of the slot array.
+                    // Source items beyond the recorded slots are not written.
                     foreach (V4DataObject.CUserInfo source in sourceList)
                     {
+                        if (index >= count)
+                        { break; }
                         switch (source.EditFlag)
                         {
                             case V4DataObjectCmnEnum.EEditFlag.Registered:
