@@ -45,9 +45,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V41toV711.Address
             ref DataObjectV711.Device.Address.CAbbrCollection destList,
             int intStartIndex)
         {
-            // Returns 0 when the start index is the last slot or past it. Starting exactly at the
-            // last slot also returns 0, even if that slot is Add or Edit.
-            if (intStartIndex >= destList.Count - 1)
+            // Returns 0 when the start index is past the last slot.
+            if (intStartIndex >= destList.Count)
             {
                 return 0;
             }
@@ -99,10 +98,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V41toV711.Address
                         case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified:
                         case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered:
                             // 送信方式毎に有効/無効を判定
-                            if (IsEnableSendMode(item))
+                            if (IsEnableSendMode(item) && intConvertCount < intEditCount)
                             {
-                                // Indexes without a bound check. More accepted source entries than
-                                // recorded slots will run past arrEditPosition.
+                                // Accepted source entries beyond the recorded slots are skipped.
                                 DataObjectV711.Device.Address.CAbbr dest = destList[arrEditPosition[intConvertCount]];
                                 // Overwrites the existing V711 object in place, so fields that
                                 // ConvertItem does not set keep their previous values.
