@@ -81,13 +81,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V422toV711.Address
                                 case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended:
                                     // DB未登録は取り除く
-                                    if (IsEnableSendMode(oItem))
+                                    if (iCount < intSize && IsEnableSendMode(oItem))
                                     {
                                         // Source entries fill target slots in order: the first
                                         // accepted entry goes to the first collected index, the
                                         // second to the second, and so on. Each accepted entry
-                                        // takes the next slot, so more accepted entries than
-                                        // collected slots run past the end of the ids array.
+                                        // takes the next slot, and entries beyond the collected
+                                        // slots are skipped.
                                         V711.Device.Address.CAbbr oDest = destList[ids[iCount]];
                                         // The existing object is updated in place, so the entry
                                         // already held by destList changes and no new object is
