@@ -41,9 +41,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V511stoV711.Address
             int length = 0;
             int num = 0;
             DRADEVIO.bt.psa.v4.DataObjectV711.Device.Address.CAbbrCollection cAbbrCollections = destList;
-            // The test is against Count - 1, so a start index on the last entry or beyond leaves
-            // destList untouched and returns 0.
-            if (intStartIndex < cAbbrCollections.Count - 1)
+            // The test is against Count, so a start index beyond the last entry leaves destList
+            // untouched and returns 0.
+            if (intStartIndex < cAbbrCollections.Count)
             {
                 int num1 = cAbbrCollections.Count - 1;
                 for (int i = intStartIndex; i <= num1; i++)
@@ -73,11 +73,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V511stoV711.Address
                         // destination slot, so the two lists pair up by order, not by AbbrNo. With
                         // slots {3, 7} and two qualifying sources, the first goes to index 3 and
                         // the second to 7.
-                        if (CAbbr.IsEnableSendMode(sourceList1))
+                        if (CAbbr.IsEnableSendMode(sourceList1) && num < length)
                         {
-                            // Relies on the number of qualifying source entries not exceeding the
-                            // number of recorded slots; one more would index past the end of the
-                            // array.
+                            // Qualifying source entries beyond the recorded slots are not written.
                             DRADEVIO.bt.psa.v4.DataObjectV711.Device.Address.CAbbr item = cAbbrCollections[numArray[num]];
                             CAbbr.ConvertItem(sourceList1, ref item);
                             num++;
