@@ -107,9 +107,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V515stoV711.Address
 
             int i = 0;
 
-            // When the start index is at or past the last element nothing is scanned and 0 is
-            // returned; with 3 entries a start of 2 already skips the loop.
-            if (intStartIndex < (dest.Count - 1))
+            // When the start index is past the last element nothing is scanned and 0 is
+            // returned; with 3 entries a start of 3 already skips the loop.
+            if (intStartIndex < dest.Count)
             {
                 for (i = intStartIndex; i <= (dest.Count - 1); i++)
                 {
@@ -151,10 +151,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V515stoV711.Address
                             case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Modified:
 
                                 // 送信モードが適合ならば...
-                                if (IsEnableSendMode(source))
+                                if (IsEnableSendMode(source) && nSrc < nDest)
                                 {
-                                    // apnDestIndex[nSrc] throws IndexOutOfRangeException once
-                                    // eligible source entries outnumber the recorded slots.
+                                    // apnDestIndex[nSrc] is read only while recorded slots remain;
+                                    // further eligible source entries are not moved.
                                     DataObjectV711.Device.Address.CAbbr destAbbr = dest[apnDestIndex[nSrc]];
 
                                     // The existing destination object is overwritten in place, so
