@@ -82,6 +82,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V55toV711.Address {
                             continue;
                         }
 
+                        if (copyCount >= intEditCount) {
+                            break;
+                        }
+
                         // dest is non-null, so ConvertItem updates the object already in destList
                         // in place rather than replacing the list element.
                         v711.Device.Address.CAbbr dest = destList[intEditIndex[copyCount]];
