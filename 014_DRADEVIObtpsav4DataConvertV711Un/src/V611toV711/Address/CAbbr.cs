@@ -50,7 +50,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V611toV711.Address
             P11.Device.Address.CAbbrCollection dest = destList;
 
 			// 変換先のリストの最大Ｉｎｄｅｘを超えていないか
-			if (intStartIndex < dest.Count - 1 )
+			if (intStartIndex <= dest.Count - 1 )
             {
                 boolOK = true;
             }
@@ -95,12 +95,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V611toV711.Address
                             // flag is skipped and uses up no slot.
                             case EEditFlag.Registered:
                             case EEditFlag.Appended:
-                                if (IsEnableSendMode(source))
+                                if (moveCount < cntEditIndex && IsEnableSendMode(source))
                                 {
                                     // The target slot is converted in place, so the object already
-                                    // in destList is changed rather than replaced. If there are
-                                    // more usable source entries than collected slots, this index
-                                    // goes past the end of cntList.
+                                    // in destList is changed rather than replaced. Usable source
+                                    // entries beyond the number of collected slots are not merged.
                                     P11.Device.Address.CAbbr editDest = dest[cntList[moveCount]];
                                     CAbbr.ConvertItem(source,ref editDest);
                                     moveCount++;
