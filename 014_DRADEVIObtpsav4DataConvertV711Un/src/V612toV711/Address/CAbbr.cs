@@ -61,9 +61,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V612toV711.Address
             // show through destList.
             TDV711.Device.Address.CAbbrCollection tempDestList = destList;
 
-            // Strict less-than: when intStartIndex is the last index or beyond, nothing is scanned
+            // When intStartIndex is beyond the last index, nothing is scanned
             // and 0 is returned.
-            if (intStartIndex < tempDestList.Count - 1)
+            if (intStartIndex <= tempDestList.Count - 1)
             {
                 //先方のコンバート開始位置以降の編集フラグが追加、変更の要素番号を取得
                 for (intCounter = intStartIndex; intCounter <= tempDestList.Count - 1; intCounter++)
@@ -101,11 +101,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V612toV711.Address
                             case CEnumDefine.EEditFlag.Modified:
                             case CEnumDefine.EEditFlag.Appended:
                                 //メール送信機能だけを変換する。
-                                if (IsEnableSendMode(sourceItem))
+                                if (IsEnableSendMode(sourceItem) && ifLoop < ifCount)
                                 {
-                                    // Indexing assumes there are at least as many qualifying
-                                    // source items as recorded slots in reverse; more qualifying
-                                    // sources than ifCount slots runs past the end of intArrIndex.
+                                    // Qualifying source items beyond the ifCount recorded slots
+                                    // are not moved.
                                     TDV711.Device.Address.CAbbr destItem = tempDestList[intArrIndex[ifLoop]];
                                     ConvertItem(sourceItem, ref destItem);
                                     ifLoop++;
