@@ -62,10 +62,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V66stoV711.Address
            
            DataObjectV711.Device.Address.CAbbrCollection _destList = destList;
            
-           // The strict "Count - 1" test means a start index on the last element does nothing and
-           // returns 0. For example, with Count 5, start index 4 writes nothing, while start index
-           // 3 scans indexes 3 and 4.
-           if ( intStartIndex < _destList.Count - 1)
+           // A start index past the last element does nothing and returns 0. For example, with
+           // Count 5, start index 5 writes nothing, while start index 4 scans index 4.
+           if ( intStartIndex <= _destList.Count - 1)
            {
               //変換元リストから、変更対象アイテムを検出する
               for ( int intIndx = intStartIndex; intIndx <= ( _destList.Count - 1 ) ; intIndx++)
@@ -103,11 +102,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V66stoV711.Address
                             || _editFlg == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered 
                             || _editFlg == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Deleted)
                         {
-                              if (IsEnableSendMode(source))
+                              if (IsEnableSendMode(source) && intWriteIndx < intChgCount)
                               {
-                                // intWriteIndx is not checked against intChgCount. If more
-                                // qualifying source entries exist than Add/Modify slots, this
-                                // indexing throws IndexOutOfRangeException.
+                                // Qualifying source entries beyond the Add/Modify slots are not
+                                // written.
                                 DataObjectV711.Device.Address.CAbbr addAbbr = _destList[intChgTargetArray[intWriteIndx]];
                                 // Converts in place. Because addAbbr is non-null, ConvertItem
                                 // overwrites the existing list element, and its EditFlag is
