@@ -55,9 +55,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V70toV711.Address
             // Counts converted entries; it is also the position in arrTarget of the next slot to
             // overwrite.
             int intMoveCnt = 0;
-            // Nothing is moved unless at least two slots exist from intStartIndex on; with 5 items
-            // and intStartIndex 4, the condition is 4 < 4 and 0 is returned.
-            if (intStartIndex < (destList.Count - 1))
+            // Nothing is moved unless at least one slot exists from intStartIndex on; with 5 items
+            // and intStartIndex 5, the condition is 5 <= 4 and 0 is returned.
+            if (intStartIndex <= (destList.Count - 1))
             {
                 //intStartIndexからのEditFlag=Modify, Newの項目を取得
                 for (int i = intStartIndex; i <= (destList.Count - 1); i++)
@@ -92,11 +92,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V70toV711.Address
                             case PSA_S.Common.CEnumDefine.EEditFlag.Registered:
                             case PSA_S.Common.CEnumDefine.EEditFlag.Appended:
                             case PSA_S.Common.CEnumDefine.EEditFlag.Modified:
-                                if (IsEnableSendMode(source))
+                                if (intMoveCnt < iTarget && IsEnableSendMode(source))
                                 {
                                     // Overwrites existing destination items in place, in source
-                                    // order. More eligible sources than collected slots run past
-                                    // the end of arrTarget.
+                                    // order. Eligible sources beyond the collected slots are
+                                    // not written.
                                     PSA_D.Address.CAbbr dest = destList[arrTarget[intMoveCnt]];
                                     //ここで変換呼び出し
                                     ConvertItem(source, ref dest);
