@@ -41,9 +41,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV31.Address {
 			int intReturnValue = 0;
 				
 			V3Device.Address.CAbbrCollection CollectionTmp = destList;
-			// With intStartIndex at or past the last index the method returns 0 and leaves
-			// destList untouched, so a one-element list is never written.
-			if (intStartIndex < CollectionTmp.Count - 1) {
+			// With intStartIndex past the last index the method returns 0 and leaves
+			// destList untouched.
+			if (intStartIndex <= CollectionTmp.Count - 1) {
 				// まず、コピー先の編集フラグ変更可能項目を調べ、
 				// arryDestIndexListに、このIndexを列挙する。
 				for(int intIndex = intStartIndex; intIndex <= CollectionTmp.Count - 1; intIndex++) {
@@ -75,7 +75,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV31.Address {
 						if (flag == V4Device.Common.CEnumDefine.EEditFlag.Modified || flag == V4Device.Common.CEnumDefine.EEditFlag.Appended || flag == V4Device.Common.CEnumDefine.EEditFlag.Deleted) {
 							// Only items that pass here consume a destination slot, so filtered
 							// items shift every later pairing up by one.
-							if(IsEnableSendMode(sourceItem)){
+							if(intCnt < intDestCnt && IsEnableSendMode(sourceItem)){
 								//MC-NV18000対応
 								//逆変換により既設定を維持する
 								//入力リスト全レコードを変換する→ConvertItem内で逆変換しているレコードがあるので、次に出力リストへの書き込みをする
@@ -86,8 +86,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV31.Address {
 							}
 						}
 					}
-					// The count of slots actually written, which equals the number of source items
-					// that passed both filters.
+					// The count of slots actually written, which is at most the number of collected
+					// destination slots.
 					intReturnValue = intCnt;
 				}
 			}
