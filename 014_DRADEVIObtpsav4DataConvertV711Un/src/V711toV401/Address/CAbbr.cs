@@ -64,9 +64,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV401.Address
             int intKeyIndex = 0;
 
             AddressV401.CAbbrCollection destAddress = destList;
-            // With intStartIndex at Count - 1 or beyond, nothing is scanned and 0 is returned, so
-            // a lone last entry is never refreshed.
-            if (intStartIndex < (destAddress.Count - 1))
+            // With intStartIndex at Count or beyond, nothing is scanned and 0 is returned.
+            if (intStartIndex <= (destAddress.Count - 1))
             {
                 for (int intLoop = intStartIndex; intLoop <= destAddress.Count - 1; intLoop++)
                 {
@@ -99,10 +98,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV401.Address
 
                                 // Group-type entries are skipped without advancing intKeyIndex, so
                                 // they do not use up a destination slot.
-                                if (IsEnableSendMode(sourceItem))
+                                if (intKeyIndex < sendCount && IsEnableSendMode(sourceItem))
                                 {
-                                    // If more eligible source items exist than collected slots,
-                                    // staDist[intKeyIndex] throws IndexOutOfRangeException; the
+                                    // Eligible source items beyond the collected slots are not written; the
                                     // pairing relies on both lists being in the same order.
                                     AddressV401.CAbbr destItem = destAddress[staDist[intKeyIndex]];
                                     ConvertItem(sourceItem, ref destItem);
@@ -276,7 +274,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV401.Address
 
                     // Line is copied above, and CommLine is set to "None" only for the listed
                     // cases; otherwise the existing dest value of CommLine stays untouched.
-                    if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") || source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4"))
+                    if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") || source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4"))
                     {
                         CommLine.CommLine = "None";
                     }
