@@ -53,9 +53,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV41.Address
             int[] arrIndexNo = null;
 
             int count = 0;
-            // This is a strict comparison against the last index. When intStartIndex is the last
-            // index or beyond it, nothing is copied and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            // This is an inclusive comparison against the last index. When intStartIndex is beyond
+            // the last index, nothing is copied and 0 is returned.
+            if (intStartIndex <= destList.Count - 1)
             {
                 int i = 0;
 
