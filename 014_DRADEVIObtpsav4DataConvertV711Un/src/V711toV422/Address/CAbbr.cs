@@ -54,10 +54,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV422.Address
             int destListIndex = 0;
             int i = 0;
             //更新のeditFlagを持つ項目のインデックス番号を取得する
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
-                // The enclosing test needs intStartIndex below Count - 1, so a start at the last
-                // element, or a list of one or zero items, converts nothing and returns 0.
+                // The enclosing test needs intStartIndex within the list, so a start past the last
+                // element, or an empty list, converts nothing and returns 0.
                 for (i = intStartIndex; i <= destList.Count - 1; i++)
                 {
                     switch (destList[i].EditFlag)
@@ -93,11 +93,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV422.Address
                             case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Added:
                             case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified:
-                                // A qualifying source item past the last flagged slot makes
-                                // addedIndexList[destListIndex] throw IndexOutOfRangeException, so
-                                // the count of qualifying source items must not exceed
-                                // addedIndexLen.
-                                if (IsEnableSendMode(sourceT))
+                                // Qualifying source items past the last flagged slot are not
+                                // written.
+                                if (destListIndex < addedIndexLen && IsEnableSendMode(sourceT))
                                 {
                                     // The existing destination object is updated in place;
                                     // ConvertItem does not allocate because destT is not null.
