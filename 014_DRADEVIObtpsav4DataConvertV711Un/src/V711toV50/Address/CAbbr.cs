@@ -55,11 +55,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV50.Address
             CAbbrCollection retList = destList;
 
             // 更新開始Index<DB数の場合は対象レコードを探索する
-            if (intStartIndex < (retList.Count - 1))
+            if (intStartIndex < retList.Count)
             {
                 // The scan begins at intStartIndex and runs to the last element. The guard above
-                // skips the scan entirely when intStartIndex is the last index or beyond. For
-                // example, with Count 5 and start 4 nothing is searched and 0 is returned.
+                // skips the scan entirely when intStartIndex is beyond the last index. For
+                // example, with Count 5 and start 5 nothing is searched and 0 is returned.
                 for (int i = intStartIndex; i <= (retList.Count - 1); i++)
                 {
                     switch (retList[i].EditFlag)
@@ -87,9 +87,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV50.Address
                 if (destIndexCount > 0)
                 {
                     // Each accepted source entry uses up the next flagged destination slot. If
-                    // more source entries pass the filter than slots were found,
-                    // arrayDestIndex[updateCount] indexes past the end and throws
-                    // IndexOutOfRangeException.
+                    // more source entries pass the filter than slots were found, the rest are not
+                    // written.
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV711.Device.Address.CAbbr source in sourceList)
                     {
                         switch (source.EditFlag)
@@ -100,7 +99,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV50.Address
                             case DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Edited:
                             case DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 // V50未対応の送信モードは対象外
-                                if (!IsEnableSendMode(source))
+                                if (!IsEnableSendMode(source) || updateCount >= destIndexCount)
                                     continue;
 
                                 // The entry is fetched by reference and overwritten in place by
