@@ -55,9 +55,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV51.Address
             int[] Index = null;
             int intIdxCount = 0;
             int intItemCount = 0;
-            // Nothing is scanned unless intStartIndex is below the last index, so a start at the
-            // last element or beyond, or an empty destList, moves nothing and returns 0.
-            if ((intStartIndex < destList.Count - 1))
+            // Nothing is scanned unless intStartIndex is within the list, so a start beyond the
+            // last element, or an empty destList, moves nothing and returns 0.
+            if ((intStartIndex < destList.Count))
             {
                 for (int no = intStartIndex; no <= destList.Count - 1; no++)
                 {
@@ -97,11 +97,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV51.Address
                                 {
                                     // Entries rejected here consume no destination slot, the same
                                     // filter CreateCollection uses.
-                                    if (IsEnableSendMode(source))
+                                    if (IsEnableSendMode(source) && intItemCount < intIdxCount)
                                     {
-                                        // Index has intIdxCount elements; this read only stays in
-                                        // range while qualifying source entries do not outnumber
-                                        // the collected positions.
+                                        // Index has intIdxCount elements; qualifying source entries
+                                        // beyond the collected positions are not written.
                                         DestAbbr dest = destList[Index[intItemCount]];
                                         ConvertItem(source, ref dest);
                                         intItemCount += 1;
