@@ -51,10 +51,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV52.Address
             int intAdd = 0;
             int intResult = 0;
 
-            // Nothing is moved unless the start index lies before the last destination slot; the
-            // method then returns 0. With five destination items, a start index of 4 or more does
+            // Nothing is moved unless the start index lies within the destination list; the
+            // method then returns 0. With five destination items, a start index of 5 or more does
             // no work.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // The bound is inclusive of the last index, so every slot from the start index to
                 // the end is scanned for reuse.
@@ -93,12 +93,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV52.Address
                             _EditFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Registered ||
                             _EditFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified)
                         {
-                            if (IsEnableSendMode(_Item))
+                            if (intResult < intAdd && IsEnableSendMode(_Item))
                             {
                                 // Slots are filled in the order they were found, and intResult
-                                // counts how many were used. This indexing has no check against
-                                // the number of slots collected, so the caller must keep the count
-                                // of qualifying source entries within intAdd.
+                                // counts how many were used. Qualifying source entries beyond the
+                                // intAdd slots collected are not written.
                                 DRADEVIO.bt.psa.v4.DataObjectV52.Device.Address.CAbbr _DestItem = destList[intAddIndex[intResult]];
                                 ConvertItem(_Item, ref _DestItem);
                                 intResult++;
