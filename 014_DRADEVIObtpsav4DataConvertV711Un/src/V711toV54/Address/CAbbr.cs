@@ -58,9 +58,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV54.Address
             // Same reference as destList, so ConvertItem below overwrites existing entries in
             // place and the caller sees the changes.
             DataObjectV54.Device.Address.CAbbrCollection destColl = destList;
-            // The condition is strict: with intStartIndex equal to Count - 1 the last slot is
-            // never scanned and 0 is returned.
-            if (intStartIndex < destColl.Count - 1)
+            // With intStartIndex equal to Count - 1 only the last slot is scanned.
+            if (intStartIndex <= destColl.Count - 1)
             {
                 // 追加、置換するindexを抽出
                 for (int i = intStartIndex; i <= destColl.Count - 1; i++)
@@ -91,11 +90,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV54.Address
                             // any other edit flag do not use up a destination slot.
                             case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified:
-                                if (IsEnableSendMode(source))
+                                if (intMove < intAdd && IsEnableSendMode(source))
                                 {
                                     // The nth eligible source entry fills the nth collected slot.
-                                    // This assumes there are at least as many eligible sources as
-                                    // slots; one extra source indexes past the end of indexlist.
+                                    // Eligible sources beyond the number of slots are not moved.
                                     DataObjectV54.Device.Address.CAbbr dest = destColl[indexlist[intMove]];
                                     ConvertItem(source, ref dest);
                                     // Counts the entries actually written, which is the method's
