@@ -49,9 +49,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV60.Address
             int intDiffNum = 0;
             int intAddIndex = 0;
 
-            // Nothing is applied when the start index is at or past the last row; a start index
-            // equal to Count - 1 also skips the single remaining row.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is applied when the start index is past the last row.
+            if (intStartIndex < destList.Count)
             {
                 // Collect, in order, the positions of rows flagged ADD or UPDATE from the start
                 // index on. These are the slots the changed source rows are written into.
@@ -82,13 +81,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV60.Address
                             case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // DELETE rows also consume a slot, so a deleted source entry still
-                            // needs an ADD or UPDATE slot in the destination. If accepted source
-                            // rows outnumber the slots, indexing the position array throws.
+                            // needs an ADD or UPDATE slot in the destination. Accepted source
+                            // rows beyond the number of slots are not applied.
                             case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Deleted:
 
                                 // The same send-mode filter as CreateCollection applies here, so
                                 // skipped entries use no slot.
-                                if (IsEnableSendMode(source))
+                                if (intAddIndex < intDiffNum && IsEnableSendMode(source))
                                 {
                                     DataObjectV60Address.CAbbr unit = destList[intDiffPositon[intAddIndex]];
                                     ConvertItem(source, ref unit);
