@@ -64,9 +64,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV611.Address
 			int intMoveCnt = 0;			// 総移し変え件数
 
 			var dList = (KNBase.CAbbrCollection)destList;
-			// Only entered when intStartIndex is below the last index. With dList.Count of 5, a
-			// start of 4 or more returns 0 without scanning.
-			if (intStartIndex < dList.Count - 1)
+			// Only entered when intStartIndex is at or below the last index. With dList.Count of 5, a
+			// start of 5 or more returns 0 without scanning.
+			if (intStartIndex <= dList.Count - 1)
 			{
 				for (int dListIndex = intStartIndex; dListIndex <= dList.Count - 1; dListIndex++)
 				{
@@ -102,9 +102,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV611.Address
 							if (!IsEnableSendMode(item)) continue;
 
 							// Source entries that pass the filter are written, in order, into the
-							// destination slots flagged Modify or Delete. If more source entries
-							// qualify than there are such slots, listIndex[intMoveCnt] goes out of
-							// range and throws.
+							// destination slots flagged Modify or Delete. Once every such slot is
+							// written, the remaining source entries are not moved.
+							if (intMoveCnt >= intMaxCnt) break;
 							var s = (KNBase.CAbbr)(dList[listIndex[intMoveCnt]]);
 							ConvertItem(item, ref s);
 							intMoveCnt += 1;
