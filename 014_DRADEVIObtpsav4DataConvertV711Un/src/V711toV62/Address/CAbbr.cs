@@ -49,9 +49,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV62.Address
             int j = 0;
             int k = 0;
 
-            // Nothing is moved unless intStartIndex is at least two below Count; a start index on
-            // the last element returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is moved unless intStartIndex is below Count; a start index on the last
+            // element is still examined.
+            if (intStartIndex <= destList.Count - 1)
             {
                 CAbbrCollection targetList = destList;
 
@@ -93,10 +93,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV62.Address
                         {
                             case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified:
-                                if (IsEnableSendMode(sourceItem))
+                                if (k < j && IsEnableSendMode(sourceItem))
                                 {
-                                    // Throws IndexOutOfRangeException if more source items qualify
-                                    // than slots were found, because k is not checked against j.
+                                    // Qualifying source items beyond the number of slots found
+                                    // are skipped, because k is checked against j.
                                     DataObjectV62.Device.Address.CAbbr destItem = targetList[targetIndex[k]];
                                     // Converts in place into the existing slot, so the slot's edit
                                     // flag is replaced by the source item's flag.
