@@ -51,10 +51,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV65.Address
             , int intStartIndex)
         {
             //イレギュラーのチェック
-            if (intStartIndex >= destList.Count - 1)
+            if (intStartIndex > destList.Count - 1)
             {
-                // With intStartIndex at or past the second-to-last index nothing is moved; for
-                // example, with 5 entries any start index of 4 or more returns 0.
+                // With intStartIndex past the last index nothing is moved; for
+                // example, with 5 entries any start index of 5 or more returns 0.
                 return 0;
             }
 
@@ -112,10 +112,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV65.Address
                         // slots in empIndex just as new or modified ones do.
                         case KM.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Registered:
                             //EditFlagがModify等と、更新されていない場合も連番で行うこととする
-                            if ((IsEnableSendMode(source)))//Sendが編集不可能だった場合、連絡先自体が圧縮されているはずのため
+                            if (intDestIndex < empIndexCount && (IsEnableSendMode(source)))//Sendが編集不可能だった場合、連絡先自体が圧縮されているはずのため
                             {
-                                // This read has no bound against empIndexCount, so there must be
-                                // no more sendable source entries than there are recorded slots.
+                                // Sendable source entries beyond the recorded slots are not
+                                // written.
                                 V65.CAbbr cAbbr65 = destList[empIndex[intDestIndex]];
                                 // Passes an existing entry, so ConvertItem updates it in place
                                 // rather than allocating a new one.
