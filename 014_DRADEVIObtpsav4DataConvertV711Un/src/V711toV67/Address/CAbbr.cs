@@ -47,9 +47,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV67.Address
             int intCounter = 0;
 
             CAbbrCollection Collection = destList;
-            // Nothing is done unless intStartIndex is below the last index. With Count 5, a start
-            // of 4 or more returns 0 without scanning.
-            if (intStartIndex < Collection.Count - 1)
+            // Nothing is done unless intStartIndex is a valid index. With Count 5, a start
+            // of 5 or more returns 0 without scanning.
+            if (intStartIndex <= Collection.Count - 1)
             {
                 int intEndIndex = Collection.Count - 1;
                 for (int i = intStartIndex; i <= intEndIndex; i++)
@@ -90,10 +90,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV67.Address
                         if (iFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Registered || iFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended
                             || iFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified)
                         {
-                            // The indexer is not bounds-checked against pAryCount. There must be
-                            // no more qualifying source entries than matched destination slots, or
-                            // pAry[intCounter] throws.
-                            if (IsEnableSendMode(pData))
+                            // Qualifying source entries beyond the matched destination slots are
+                            // not written.
+                            if (intCounter < pAryCount && IsEnableSendMode(pData))
                             {
                                 CAbbrFV4 tem = Collection[pAry[intCounter]];
                                 ConvertItem(pData, ref tem);
