@@ -62,7 +62,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV79.Address
              V79Dest.CAbbrCollection LowestBasedList = destList;
 
              //変更可能な残りがあり、保存情報がある場合 新規作成か上書き保存の場合
-             if (intStartIndex < LowestBasedList.Count - 1)
+             if (intStartIndex <= LowestBasedList.Count - 1)
              {
                  //変更したいものを探す。
                  //変更後の最大値までLOOP
@@ -93,12 +93,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV79.Address
                              case DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended:
                              case DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified:
                              case DRADEVIO.bt.psa.v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Deleted:
-                                 if (IsEnableSendMode(source))
+                                 if (IsEnableSendMode(source) && intChangedListCount < intChangedNoCount)
                                  {
-                                     // This assumes there are at least as many convertible sources
-                                     // as collected slots. One more convertible source than slots
-                                     // makes the index run past the end of changedArrayNo and
-                                     // throws.
+                                     // Convertible sources beyond the number of collected slots
+                                     // are not converted, so the index stays within
+                                     // changedArrayNo.
                                      V79Dest.CAbbr changedItem = LowestBasedList[changedArrayNo[intChangedListCount]];
                                      // Overwrites the existing destination object in place, so
                                      // destList sees the change without the element being
