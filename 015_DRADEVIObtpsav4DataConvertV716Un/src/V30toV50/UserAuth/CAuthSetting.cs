@@ -231,7 +231,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV50.UserAuth
             // This pads the list with empty entries numbered from intEditIndex through 20
             // inclusive. With intEditIndex 1 that adds 20 entries (1 to 20). With 2 it adds 19 (2
             // to 20), for 20 in total.
-            if (20 > intEditIndex)
+            if (20 >= intEditIndex)
             {
                 for (intCnt = intEditIndex; intCnt <= 20; intCnt++)
                 {
