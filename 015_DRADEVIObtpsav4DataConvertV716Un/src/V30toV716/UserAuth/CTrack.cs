@@ -51,10 +51,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV716.UserAuth
 
             DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.CTrackInfoCollection destList2 = destList;
 
-            // The scan runs only when the start position is before the last destination entry. If
-            // the start is the last entry, past it, or the list is empty, nothing is copied and 0
-            // is returned.
-            if ((intStartIndex < destList2.Count - 1))
+            // The scan runs only when the start position is within the destination list. If the
+            // start is past the last entry, or the list is empty, nothing is copied and 0 is
+            // returned.
+            if ((intStartIndex <= destList2.Count - 1))
             {
 
                 for (intIndex = intStartIndex; (intIndex <= destList2.Count - 1); intIndex++)
@@ -82,6 +82,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV716.UserAuth
                     // qualifying source goes to index 3 and the second to index 5.
                     foreach (bt.psa.v3.DataObjectV30.Device.UserAuth.CTrackInfo oItem in sourceList)
                     {
+                        if ((intEditedIndex >= intEditArrayCount))
+                        {
+                            break;
+                        }
                         switch (oItem.EditFlag)
                         {
                             // NotEdit, Modify and Delete source entries all take a slot. Any other
@@ -93,9 +97,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV716.UserAuth
                                 DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.CTrackInfoCollection oCollection = destList2;
 
                                 // Converts in place into the existing destination object, so that
-                                // list entry is updated rather than replaced. Once more source
-                                // entries qualify than there are edited positions, the index runs
-                                // past the array.
+                                // list entry is updated rather than replaced. Source entries beyond
+                                // the edited positions are not converted.
                                 CTrack.ConvertItem(source: oItem, dest: oCollection[intEditIndexArray[intEditedIndex]]);
 
                                 intEditedIndex = (intEditedIndex + 1);
