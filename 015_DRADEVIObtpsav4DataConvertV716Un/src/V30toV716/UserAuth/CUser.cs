@@ -48,9 +48,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV716.UserAuth
 
             DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.CUserInfoCollection destList2 = destList;
 
-            // Copying happens only when the start position is before the last destination entry.
+            // Copying happens only when the start position is within the destination list.
             // Otherwise the result is 0.
-            if ((intStartIndex < destList2.Count - 1))
+            if ((intStartIndex <= destList2.Count - 1))
             {
 
                 for (intIndex = intStartIndex; (intIndex <= destList2.Count - 1); intIndex++)
@@ -75,6 +75,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV716.UserAuth
                     // destination entry.
                     foreach (bt.psa.v3.DataObjectV30.Device.UserAuth.CUserInfo oItem in sourceList)
                     {
+                        if ((intEditedIndex >= intEditArrayCount))
+                        {
+                            break;
+                        }
                         switch (oItem.EditFlag)
                         {
                             case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered:
@@ -83,9 +87,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV716.UserAuth
 
                                 DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.CUserInfoCollection oCollection = destList2;
 
-                                // Overwrites the existing destination user in place. More
-                                // qualifying sources than edited positions would index past the
-                                // array.
+                                // Overwrites the existing destination user in place. Sources
+                                // beyond the edited positions are not converted.
                                 CUser.ConvertItem(source: oItem, dest: oCollection[intEditIndexArray[intEditedIndex]], oAppOption: oAppOption);
 
                                 intEditedIndex = (intEditedIndex + 1);
