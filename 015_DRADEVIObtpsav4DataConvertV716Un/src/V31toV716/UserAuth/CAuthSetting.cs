@@ -69,16 +69,15 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V31toV716.UserAuth
                 dest.AuthMode.ServerSetting.FunctionLimit.EnableScan2 = "Off";
             }
 
-            // EnablePrint2 is set from IsEnablePrintSend here and again from IsEnablePrint further
-            // down. Only the later assignment survives, so the two blocks must stay in this order
-            // for the current result.
+            // EnablePrintSend2 is set from IsEnablePrintSend here, and EnablePrint2 from
+            // IsEnablePrint further down.
             if (source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend == true)
             {
-                dest.AuthMode.ServerSetting.FunctionLimit.EnablePrint2 = "All";
+                dest.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend2 = "All";
             }
             else
             {
-                dest.AuthMode.ServerSetting.FunctionLimit.EnablePrint2 = "Off";
+                dest.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend2 = "Off";
             }
 
             if (source.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend == true)
@@ -184,7 +183,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V31toV716.UserAuth
             }
 
             //空のサーバー情報を20件目まで追加
-            if (intAuthenticationServerInfoIndex < 20)
+            if (intAuthenticationServerInfoIndex <= 20)
             {
                 // Padding runs from the current index up to and including 20, with Index stored as
                 // a decimal string. Example: Active Directory with 3 domains gives an index of 5,
