@@ -41,9 +41,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V31toV716.UserAuth
 
             DataObjectV716.Device.UserAuth.CTrackInfoCollection list = destList;
 
-            // Nothing is done unless intStartIndex is before the last element. A start index equal
-            // to Count - 1 returns 0 even when that slot is free.
-            if (intStartIndex < list.Count - 1)
+            // Nothing is done unless intStartIndex is within the list. A start index equal
+            // to Count - 1 still fills that slot when it is free.
+            if (intStartIndex <= list.Count - 1)
             {
 
                 //入力されているインデックスを設定する
@@ -76,10 +76,14 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V31toV716.UserAuth
                     //リストのカウント分ループする
                     foreach (DataObjectV31.Device.UserAuth.CTrackInfo item in sourceList)
                     {
+                        // Once every free slot is filled, the remaining source tracks are not
+                        // converted.
+                        if (intChangeCount >= intCount)
+                        {
+                            break;
+                        }
                         // Deleted source tracks, meaning those with any flag other than NoMethod,
-                        // Add or Set, are skipped and use no slot. The number of convertible
-                        // source tracks must not exceed the number of free slots, or the lookup in
-                        // arrCreateIndexs goes out of range.
+                        // Add or Set, are skipped and use no slot.
                         switch (item.EditFlag)
                         {
                             case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered:
