@@ -57,9 +57,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V322toV716.Address
             int[] intIndexs = null;
             int intTempCnt = 0;
             int intConvCnt = 0;
-            // With a start index at or past the last position nothing is moved and 0 is returned;
-            // for example with 5 items a start of 4 does nothing, though position 4 exists.
-            if (intStartIndex < destList.Count - 1)
+            // With a start index past the last position nothing is moved and 0 is returned.
+            if (intStartIndex <= destList.Count - 1)
             {
                 //変更対象の選出
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -75,7 +74,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V322toV716.Address
 
                 // Source entries are written over the selected target items in turn, one per
                 // accepted entry; intConvCnt is the next slot to use. If there are more accepted
-                // entries than selected slots the index goes past the array and throws.
+                // entries than selected slots the extra entries are not moved.
                 if (intTempCnt > 0)
                 {
 
@@ -88,7 +87,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V322toV716.Address
                             case V322EnumDefine.EEditFlag.Registered:
                             case V322EnumDefine.EEditFlag.Appended:
                             case V322EnumDefine.EEditFlag.Deleted:
-                                if (IsEnableSendMode(objFromListItem))
+                                if (intConvCnt < intTempCnt && IsEnableSendMode(objFromListItem))
                                 {
                                     // The existing target object is updated in place, so its
                                     // position in destList stays the same and only its fields and
