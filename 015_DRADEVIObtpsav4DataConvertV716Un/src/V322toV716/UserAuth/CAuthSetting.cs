@@ -140,7 +140,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V322toV716.UserAuth
             // Example: with Ntlm, tmp_count is 2, so blanks 2 to 20 are added after the Index "1"
             // entry. With no server mode, tmp_count stays 1 and twenty blank entries numbered 1 to
             // 20 are added.
-            if (tmp_count < 20)
+            if (tmp_count <= 20)
             {
                 // The bound is inclusive, so index 20 is included.
                 for (intIndex = tmp_count; intIndex <= 20; intIndex++)
