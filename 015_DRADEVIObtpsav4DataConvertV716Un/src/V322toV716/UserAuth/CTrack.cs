@@ -46,9 +46,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V322toV716.UserAuth
 
 			do
 			{
-				// With fewer than two entries left after the start, nothing is refilled and 0 is
-				// returned; a start at the last index is skipped too.
-				if (intStartIndex >= (destList.Count - 1))
+				// With no entries left from the start onward, nothing is refilled and 0 is
+				// returned.
+				if (intStartIndex > (destList.Count - 1))
 				{
 					// スタートより大きかったら終了
 					break;
@@ -88,6 +88,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V322toV716.UserAuth
 				// 変換
 				foreach (DataObjectV322.Device.UserAuth.CTrackInfo oSource in sourceList)
 				{
+					if (intSourceIndex >= intAdd)
+					{
+						break;
+					}
 					// Only NotEdited, Add and Modify source entries take a slot; any other flag is
 					// skipped and does not advance the index.
 					switch (oSource.EditFlag)
@@ -96,9 +100,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V322toV716.UserAuth
 						case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended:
 						case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified:
 							// Source entries are matched to modified dest slots in order: the
-							// third qualifying source fills the third modified entry found. More
-							// qualifying sources than modified slots runs past the end of arrIndex
-							// and throws.
+							// third qualifying source fills the third modified entry found.
+							// Qualifying sources beyond the modified slots are not converted.
 							CTrack.ConvertItem(oSource, destList[arrIndex[intSourceIndex]], IsMonochrome);
 							intSourceIndex += 1;
 							break;
