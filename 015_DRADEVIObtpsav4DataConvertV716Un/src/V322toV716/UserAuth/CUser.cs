@@ -44,9 +44,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V322toV716.UserAuth
 
 			do
 			{
-				// Same bound as the track version: a start at or past the second-to-last dest
-				// entry returns 0 without converting.
-				if (intStartIndex >= (destList.Count - 1))
+				// A start past the last dest entry returns 0 without converting.
+				if (intStartIndex > (destList.Count - 1))
 				{
 					// スタートより大きかったら終了
 					break;
@@ -83,14 +82,18 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V322toV716.UserAuth
 				// 変換
 				foreach (DataObjectV322.Device.UserAuth.CUserInfo oSource in sourceList)
 				{
+					if (intSourceIndex >= intAdd)
+					{
+						break;
+					}
 					switch (oSource.EditFlag)
 					{
 						case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered:
 						case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended:
 						case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified:
 							// Qualifying source entries fill the modified dest entries in the
-							// order they were found; if there are more sources than modified
-							// slots, arrIndex is overrun and this throws.
+							// order they were found; once every modified slot is filled, the
+							// move stops.
 							CUser.ConvertItem(oSource, destList[arrIndex[intSourceIndex]], oAppOption);
 							intSourceIndex += 1;
 							break;
