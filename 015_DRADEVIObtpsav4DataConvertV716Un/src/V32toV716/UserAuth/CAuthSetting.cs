@@ -186,7 +186,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
             // Fills the remaining slots up to and including 20 with empty entries indexed by their
             // slot number. For example, intSeqNum 2 adds 19 blanks with indexes "2" to "20". Once
             // all 20 slots are used, intSeqNum is 21 and nothing is added.
-            if (intSeqNum < 20)
+            if (intSeqNum <= 20)
             {
                 // The blank entries keep the default EditFlag and server fields of a new
                 // CAuthenticationServerInfo; only Index is set.
