@@ -46,9 +46,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
             int intTrackNum = 0;
             int intIndex;
 
-            // Strictly less than Count - 1, so a start index at the last element does nothing. For
-            // example, with Count 5 and a start of 4, the method returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // A start index past the last element does nothing. For example, with Count 5 and a
+            // start of 5, the method returns 0.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (intIndex = intStartIndex; intIndex <= destList.Count - 1; intIndex++)
                 {
@@ -72,11 +72,14 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
 
                 if (intIndexCount > 0)
                 {
-                    // Source items are mapped to the collected slots in order. The index is not
-                    // bounds-checked, so the source must not have more qualifying items than there
-                    // are collected slots.
+                    // Source items are mapped to the collected slots in order. Once every
+                    // collected slot is filled, the remaining source items are not converted.
                     foreach (v32.Device.UserAuth.CTrackInfo item in sourceList)
                     {
+                        if (intTrackNum >= intIndexCount)
+                        {
+                            break;
+                        }
                         switch (item.EditFlag)
                         {
                             // Source items with other flags, such as delete, are skipped and use
