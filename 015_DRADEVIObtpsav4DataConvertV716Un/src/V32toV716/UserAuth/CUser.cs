@@ -57,9 +57,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
             // never reassigned here.
             DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.CUserInfoCollection objList = destList;
 
-            // Nothing is converted when the start index is the last position or beyond, so a start
-            // index equal to Count - 1 returns 0 even if that entry is flagged Add.
-            if (intStartIndex < (objList.Count - 1))
+            // Nothing is converted when the start index is beyond the last position.
+            if (intStartIndex <= (objList.Count - 1))
             {
                 for (Int32 i = intStartIndex; i <= objList.Count - 1; i++)
                 {
@@ -83,9 +82,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
                     foreach (DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CUserInfo type in sourceList)
                     {
                         // Source entries flagged Empty, Change or Delete are paired in order with
-                        // the collected destination slots; with 3 matching sources and 2 slots,
-                        // the third lookup reads past the array and throws
-                        // IndexOutOfRangeException.
+                        // the collected destination slots; once every slot is used, the remaining
+                        // source entries are not converted.
+                        if (intConvertedCount >= intIndexCount)
+                        {
+                            break;
+                        }
                         switch (type.EditFlag)
                         {
                             case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered:
