@@ -55,10 +55,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V345toV716.Address
             int intNullDataCount = 0;
             int intCount = 0;
             DataObjectV716.Device.Address.CAbbrCollection clDestCollection = destList;
-            // Returns zero when the start index is at or past the last slot, so the final slot is
-            // never considered for placement; for example, with 10 slots and a start of 9, nothing
-            // is moved.
-            if (intStartIndex >= clDestCollection.Count - 1) return intCount;
+            // Returns zero when the start index is past the last slot, so there is no slot to
+            // consider for placement.
+            if (intStartIndex >= clDestCollection.Count) return intCount;
 
             // First pass: collect, in ascending order, the indices of slots whose edit flag is
             // Null or Delete, treating them as free for reuse.
@@ -94,6 +93,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V345toV716.Address
                 // source entry overwrites the n-th free slot.
                 foreach (DataObjectV345.Device.Address.CAbbr source in sourceList)
                 {
+                    if (intNullDataCount >= intNoEntityCount) break;
                     DataObjectV345.Device.Common.CEnumDefine.EEditFlag eEditFlag = source.EditFlag;
 
                     // Source entries flagged Null, Delete or Setting are taken; an entry with any
