@@ -191,7 +191,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V34toV716.UserAuth
             // When 20 slots are already taken the padding is skipped. Otherwise blank entries with
             // Index values from intLoopCounter through "20" are appended. For example, an Ntlm
             // setup adds 19 blanks with Index "2" to "20".
-            if (intLoopCounter < 20)
+            if (intLoopCounter <= 20)
             {
                 for (callCount = intLoopCounter; callCount <= 20; callCount++)
                 {
