@@ -39,9 +39,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V34toV716.UserAuth
             // Nonactive. They are reused in order for the source entries that get saved.
             int[] intEdtIndex = null;
             int intEdtCount = 0, intSourceIndex = 0;
-            // Nothing is moved unless there are at least two dest items at or after intStartIndex,
-            // which is why the comparison uses Count - 1.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is moved unless there is at least one dest item at or after intStartIndex.
+            if (intStartIndex < destList.Count)
             {
                 {
                     var withBlock = destList;
@@ -71,10 +70,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V34toV716.UserAuth
                 if (intEdtCount > 0)
                 {
                     // The source entries to save are matched one to one with the collected slots.
-                    // If there are more of them than free slots, intEdtIndex[intSourceIndex] goes
-                    // past the array's end and throws IndexOutOfRangeException.
+                    // Once every free slot is filled, the remaining source entries are not saved.
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.CTrackInfo sourceInstance in sourceList)
                     {
+                        if (intSourceIndex >= intEdtCount) break;
                         // If EditFlag = No change, Add or Change, save the data
                         switch (sourceInstance.EditFlag)
                         {
