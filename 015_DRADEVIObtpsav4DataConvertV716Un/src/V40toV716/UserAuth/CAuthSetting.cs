@@ -102,7 +102,8 @@ public class CAuthSetting
 		num = 0;
 		while (num <= num2)
 		{
-			// dest2 starts as null and stays null, so each call creates a new domain-info object.
+			// dest2 is reset to null before each call, so each call creates a new domain-info object.
+			dest2 = null;
 			serverSetting.ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[num], ref dest2));
 			num++;
 		}
@@ -154,9 +155,8 @@ public class CAuthSetting
 			}
 		}
 		// Pads the list with blank entries numbered num3 through 20. When nothing was added, this
-		// gives indices 1–20. When num3 is 20, the guard skips padding even though 20 entries have
-		// not been reached.
-		if (num3 < 20)
+		// gives indices 1–20. When num3 is 21, the list is already full and no padding is added.
+		if (num3 <= 20)
 		{
 			num = num3;
 			while (num <= 20)
