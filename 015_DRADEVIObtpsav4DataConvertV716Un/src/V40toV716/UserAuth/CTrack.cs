@@ -32,9 +32,9 @@ public class CTrack
 		int num = 0;
 		int num2 = 0;
 		DataObjectV716.Device.UserAuth.CTrackInfoCollection cTrackInfoCollection = destList;
-		// The comparison uses Count - 1, so when intStartIndex is the last index nothing is moved.
-		// For example, with Count 5 and start 4, the method returns 0.
-		if (intStartIndex < cTrackInfoCollection.Count - 1)
+		// The scan includes the last index, so a start at the last index can still reuse that slot.
+		// For example, with Count 5 and start 4, slot 4 is checked.
+		if (intStartIndex < cTrackInfoCollection.Count)
 		{
 			int num3 = cTrackInfoCollection.Count - 1;
 			int num4 = intStartIndex;
@@ -63,8 +63,11 @@ public class CTrack
 					DataObjectV40.Device.Common.CEnumDefine.EEditFlag editFlag2 = source.EditFlag;
 					if ((uint)editFlag2 <= 1u || editFlag2 == DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered)
 					{
-						// Nothing checks num2 against num. If more source records qualify than
-						// there are free slots, array[num2] throws IndexOutOfRangeException.
+						// Once every free slot is filled, the remaining qualifying records are not written.
+						if (num2 >= num)
+						{
+							break;
+						}
 						ConvertItem(source, cTrackInfoCollection[array[num2]]);
 						num2++;
 					}
