@@ -56,9 +56,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V511stoV716.Address
 
 			// 移す先から、編集マーク『＊』の位置を管理させます
 			DataObjV716.Device.Address.CAbbrCollection oAbbrCollectionDest = destList;
-			// Start must be strictly below the last index. With Count 10 and start 9, nothing is
+			// Start must not exceed the last index. With Count 10 and start 10, nothing is
 			// scanned and 0 is returned.
-			if (intStartIndex < oAbbrCollectionDest.Count - 1)
+			if (intStartIndex <= oAbbrCollectionDest.Count - 1)
 			{
 				for (int index = intStartIndex; index <= oAbbrCollectionDest.Count - 1; index++)
 				{
@@ -98,11 +98,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V511stoV716.Address
 							case DataObjV511s.Device.Common.CEnumDefine.EEditFlag.Modified:
 								// Source entries with an unset send mode neither consume a slot
 								// nor count toward the result.
-								if (IsEnableSendMode(item))
+								if (IsEnableSendMode(item) && intMoveCount < intEditFlagCheckCount)
 								{
 								// The n-th eligible source entry lands in the n-th recorded slot.
-								// There must be no more eligible entries than recorded slots, or
-								// indexing past the array's end throws.
+								// Once every recorded slot is filled, further eligible entries
+								// are skipped.
 								DataObjV716.Device.Address.CAbbr wkItem = oAbbrCollectionDest[arrEditFlagCheckSubscript[intMoveCount]];
 								// wkItem is non-null here, so ConvertItem overwrites the existing
 								// destination object in place.
