@@ -42,7 +42,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V613toV716.Address
             int i, j = 0;
 
             // DataObjectV613.Device.Address.CAbbrCollectionからDataObjectV716.Device.Address.CAbbrCollectionに変更ニーズの項目のEditFlagと同じ要素のIndexを抽出する。
-            if (intStartIndex >= destList.Count - 1)
+            if (intStartIndex >= destList.Count)
             {
                 return 0;
             }
