@@ -65,9 +65,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V63toV716.Address
             int intIndex = 0;
             int intCopyCount = 0;
 
-            // Slots are only collected when intStartIndex is below Count - 1. Otherwise nothing is
-            // written and 0 is returned. For example, with Count 5 and start 4, no copy is made.
-            if (intStartIndex < destList.Count - 1)
+            // Slots are only collected when intStartIndex is at most Count - 1. Otherwise nothing is
+            // written and 0 is returned. For example, with Count 5 and start 5, no copy is made.
+            if (intStartIndex <= destList.Count - 1)
             {
                 //コピー先で、上書き対象になるインデックスを取得する
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -109,7 +109,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V63toV716.Address
                             case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 {
                                     // 送信宛先が対象モード時のみ変換
-                                    if (IsEnableSendMode(source))
+                                    if (IsEnableSendMode(source) && intCopyCount < intIndex)
                                     {
                                         //上書き対象を上書き
                                         DRADEVIO.bt.psa.v4.DataObjectV716.Device.Address.CAbbr dest = destList[AbbrIndexArray[intCopyCount]];
