@@ -46,9 +46,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V66stoV716.Address
             int intListCount = 0;
             int intUpdateCount = 0;
 
-            // A start index at the last element or beyond skips all work and returns 0, so a
-            // single remaining slot is never filled.
-            if (intStartIndex < destList.Count - 1)
+            // A start index beyond the last element skips all work and returns 0.
+            if (intStartIndex < destList.Count)
             {
                 ///■番号宛先をインクリメント検索　□操作種別＝追加or更新　list化
                 for (int i = intStartIndex; i < destList.Count; i++)
@@ -77,13 +76,14 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V66stoV716.Address
                         {
                             if (IsEnableSendMode(source) == true)
                             {
-                                // Source and target are paired by count, not by number. Three
-                                // usable sources and two target slots would read intIndexList[2]
-                                // and throw IndexOutOfRangeException, because the count is never
-                                // checked against intListCount.
-                                V716Address.CAbbr dest = destList[intIndexList[intUpdateCount]];
-                                ConvertItem(source, ref dest);
-                                intUpdateCount++;
+                                // Source and target are paired by count, not by number. Usable
+                                // sources beyond the number of target slots are not copied.
+                                if (intUpdateCount < intListCount)
+                                {
+                                    V716Address.CAbbr dest = destList[intIndexList[intUpdateCount]];
+                                    ConvertItem(source, ref dest);
+                                    intUpdateCount++;
+                                }
                             }
                         }
                     }
