@@ -56,7 +56,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV54.Address
             int movecount = 0;
 
             //移動先の編集状態をチェックして更新する
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int _EditArrayCnt = intStartIndex; _EditArrayCnt <= destList.Count - 1; _EditArrayCnt++)
                 {
