@@ -54,7 +54,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V74toV716.Address
             int wTemp = 0;
 
             // 差分コピー範囲の探査 ( 要更新の位置を索敵する)
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int wDestCnt = intStartIndex; wDestCnt <= destList.Count - 1; wDestCnt++)
                 {
@@ -93,11 +93,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V74toV716.Address
                             || tprSts == CMN74.CEnumDefine.EEditFlag.Appended
                             || tprSts == CMN74.CEnumDefine.EEditFlag.Modified)
                         {
-                            if (IsEnableSendMode(sourceItem))
+                            if (IsEnableSendMode(sourceItem) && wTemp < wCnt)
                             {
-                                // wTemp is never compared with wCnt; if more source entries
-                                // qualify than there are reusable slots, this index runs past the
-                                // end of wDestIndex.
+                                // wTemp is kept below wCnt; source entries beyond the reusable
+                                // slots are not copied.
                                 ADRSS716.CAbbr destItem = destList[wDestIndex[wTemp]];
                                 // ConvertItem writes into the existing destination object, so the
                                 // list is updated in place and the returned reference is not
