@@ -119,7 +119,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV50.UserAuth
             dest.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList = new CActiveDirectoryDomainInfoList();
 
             for (i = 0; i <= source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1; i++)
+            {
+                cActiveDirectoryDomainInfo = null;
                 dest.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[i], ref cActiveDirectoryDomainInfo));
+            }
 
             CFunctionLimit cFunctionLimit;
             int authNoIndex = 1;
@@ -188,7 +191,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV50.UserAuth
             // authNoIndex is 7. Blank slots 7 to 20 are then added, for twenty entries in all.
             // When the type is not "Server", authNoIndex stays at 1 and all twenty entries are
             // blank.
-            if (authNoIndex < 20)
+            if (authNoIndex <= 20)
             {
                 // Each blank slot gets its loop number as its Index. Entries copied from the
                 // domain list keep the Index they had in the source.
