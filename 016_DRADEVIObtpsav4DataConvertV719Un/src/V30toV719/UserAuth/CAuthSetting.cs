@@ -161,7 +161,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV719.UserAuth
 
 			// Fills the list up to index 20 with empty entries whose Index is the slot number;
 			// e.g. starting at 5 adds entries 5 through 20, sixteen in all.
-			if (intAuthServerIndex < 20)
+			if (intAuthServerIndex <= 20)
 			{
 				// 20に満たない場合は機器側がNotesの04と同じデータを入力する前提になっているため、
 				// そのための空データを 20になるまで入力を行う
