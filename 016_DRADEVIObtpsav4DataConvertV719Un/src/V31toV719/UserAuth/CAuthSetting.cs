@@ -186,7 +186,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V31toV719.UserAuth
       // Pads the list with empty entries numbered from intNowCnt through 20 inclusive. Example:
       // after one Ntlm server, intNowCnt is 2 and entries 2 to 20 are added, 20 in total. When 19
       // domains fill it, intNowCnt is 21 and nothing is added.
-      if (intNowCnt < 20)
+      if (intNowCnt <= 20)
       {
           for (int i = intNowCnt; i <= 20; i++)
           {
