@@ -49,9 +49,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V31toV719.UserAuth
       int updateIndexesCnt = 0;
       int lngIndex = 0;
 
-      // The strict comparison skips the case where intStartIndex is the last position, so a single
-      // remaining slot is never filled. Example: with 5 entries, start index 4 gives 0.
-      if (intStartIndex < destList.Count - 1)
+      // Every start position up to the last entry is processed, so a single remaining slot can be
+      // filled. Example: with 5 entries, start index 4 can give 1.
+      if (intStartIndex <= destList.Count - 1)
       {
         for (int i = intStartIndex; i <= destList.Count - 1; i++)
         {
@@ -73,10 +73,15 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V31toV719.UserAuth
 
         if (updateIndexesCnt > 0)
         {
-          // Only New, NoChange and Delete source items take a slot, in list order. More such items
-          // than eligible slots would run past the end of updateIndexesAry and throw.
+          // Only New, NoChange and Delete source items take a slot, in list order. Such items beyond
+          // the eligible slots are not written.
           foreach (v3.CTrackInfo item in sourceList)
           {
+            if (lngIndex >= updateIndexesCnt)
+            {
+              break;
+            }
+
             switch (item.EditFlag)
             {
               case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended:
