@@ -49,9 +49,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V322toV719.Address
             int intIndex = 0;
             int intCountIndex = 0;
 
-            // Nothing is done unless at least two slots exist from intStartIndex on. When
-            // intStartIndex equals Count - 1, the single last slot is never used.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is done unless at least one slot exists from intStartIndex on.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (var i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -79,11 +78,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V322toV719.Address
                             case CEnumDefine.EEditFlag.Registered:
                             case CEnumDefine.EEditFlag.Modified:
 
-                                if (IsEnableSendMode(item) == true)
+                                if (IsEnableSendMode(item) == true && intCountIndex < intIndex)
                                 {
-                                    // This assumes there are at least as many collected slots as
-                                    // qualifying source items. If there are more items, arrayInt
-                                    // runs out and an IndexOutOfRangeException is thrown.
+                                    // Once every collected slot is used, further qualifying
+                                    // source items are not written.
                                     DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address.CAbbr destOne = destList[arrayInt[intCountIndex]];
                                     ConvertItem(item, ref destOne);
                                     intCountIndex++;
