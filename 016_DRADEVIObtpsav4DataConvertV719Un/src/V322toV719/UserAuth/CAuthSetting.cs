@@ -99,9 +99,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V322toV719.UserAuth
 			i = 0;
 			while (i <= num)
 			{
-				// dest2 is null on the first call, so ConvertList creates one object and hands it
-				// back through ref; later calls reuse that same object, so every list element may
-				// be the same instance holding the last domain's values.
+				// dest2 is reset before each call, so ConvertList creates a new object for every
+				// domain and hands it back through ref.
+				dest2 = null;
 				serverSetting.ActiveDirectoryDomainInfoList.Add(UserAuth.CAuthSetting.ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[i], ref dest2));
 				i++;
 			}
@@ -152,7 +152,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V322toV719.UserAuth
 			// with an ActiveDirectory setup and 3 extra domains, num2 ends at 5, so slots 5
 			// through 20 are added as blanks, 20 entries in all. With no server auth, num2 stays 1
 			// and all 20 slots are blank.
-			if (num2 < 20)
+			if (num2 <= 20)
 			{
 				i = num2;
 				while (i <= 20)
