@@ -166,7 +166,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V32toV719.UserAuth
             // The list is padded with empty entries, numbered as strings, from the next free slot
             // up to 20. Example: the primary plus 3 domains gives intServerIndex 5, so filler
             // slots 5 to 20 are added.
-            if (intServerIndex < 20)
+            if (intServerIndex <= 20)
             {
                 for (i = intServerIndex; i <= 20; i++)
                 {
