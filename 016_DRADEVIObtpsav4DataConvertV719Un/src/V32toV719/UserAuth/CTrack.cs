@@ -51,9 +51,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V32toV719.UserAuth
             int intDwstLoop = 0;
             v02.CTrackInfoCollection objDestList = destList;
 
-            // The check is strictly below Count - 1, so a start index on the last item skips the
-            // work and returns 0.
-            if (intStartIndex < (objDestList.Count - 1))
+            // The check includes Count - 1, so a start index on the last item still does the
+            // work.
+            if (intStartIndex <= (objDestList.Count - 1))
             {
                 for (int i = intStartIndex; i <= (objDestList.Count - 1); i++)
                 {
@@ -79,9 +79,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V32toV719.UserAuth
                             case CEnumDefine.EEditFlag.Registered:
                             case CEnumDefine.EEditFlag.Appended:
                             case CEnumDefine.EEditFlag.Modified:
-                                // This relies on having at least as many matching target slots as
-                                // qualifying source items. Example: 3 such source items and 2
-                                // slots throw IndexOutOfRangeException on the third.
+                                // Qualifying source items beyond the number of matching target
+                                // slots are skipped. Example: 3 such source items and 2
+                                // slots leave the third unconverted.
+                                if (intDwstLoop >= intIndexCount)
+                                    break;
                                 ConvertItem(source, objDestList[indexs[intDwstLoop]]);
                                 intDwstLoop++;
                                 break;
