@@ -147,7 +147,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V34toV719.UserAuth
                     }
                     // Remaining slots from j2 up to 20 are filled with empty entries that carry
                     // only their number as Index.
-                    if (j2 < 20)
+                    if (j2 <= 20)
                     {
                         for (int i = j2; i <= 20; i++)
                         {
