@@ -58,9 +58,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V401toV719.Address
             // means nothing was moved.
             int intCountMove = 0; // 変更済みカウンタ
 
-            // The test is strictly below Count - 1, so a start index at the last position, or an
+            // The test is at most Count - 1, so a start index past the last position, or an
             // empty destination, skips all work and returns 0.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 //編集対象の変更なし際の配列作成
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -96,12 +96,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V401toV719.Address
                             case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 // The same send-mode filter as CreateCollection applies, so
                                 // fax-type entries never use up a slot.
-                                if (IsEnableSendMode(sourceItem))
+                                if (IsEnableSendMode(sourceItem) && intCountMove < intCountNoEdit)
                                 {
                                     // The n-th accepted source entry goes into the n-th collected
                                     // slot. If more source entries qualify than there are slots,
-                                    // aryIndex[intCountMove] goes past the end of the array and
-                                    // throws IndexOutOfRangeException.
+                                    // the extra entries are passed over.
                                     DataObjectV719.Device.Address.CAbbr destItem = destList[aryIndex[intCountMove]];
                                     // destItem already points at an existing entry, so ConvertItem
                                     // overwrites that entry in place and does not create a new
