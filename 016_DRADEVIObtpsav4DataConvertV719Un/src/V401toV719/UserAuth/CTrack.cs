@@ -46,7 +46,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V401toV719.UserAuth
             int i;
 
             //書き込み先コレクションのEditFlagを見る。
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -72,10 +72,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V401toV719.UserAuth
                 {
                     // Source items with NonEdit, AddedNew or Modify are written in order into the
                     // collected dest slots. For example, collected slots [2, 5] take the first two
-                    // eligible sources. A third eligible source would run past the array and throw
-                    // IndexOutOfRangeException.
+                    // eligible sources; a third eligible source is not written.
                     foreach (CTrackInfo source in sourceList)
                     {
+                        if (intSourList_idx >= intDestSrc_idx)
+                        {
+                            break;
+                        }
                         //発信側の書き込みフラグを見る。
                         switch (source.EditFlag)
                         {
