@@ -180,9 +180,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V40toV719.UserAuth
 
             // The padding adds blank entries with Index values from the counter through 20, both
             // included. Starting at 1 gives 20 entries, and starting at 2 gives 19 more for 20 in
-            // total. When the counter is 20 or 21 the block is skipped, so 20 AD entries end up
+            // total. When the counter is 21 the block is skipped, so 20 AD entries end up
             // without padding.
-            if (intAuthenticationServerInfoListCount < 20)
+            if (intAuthenticationServerInfoListCount <= 20)
             {
                 for (i = intAuthenticationServerInfoListCount; i <= 20; i++)
                 {
