@@ -80,6 +80,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V40toV719.UserAuth
                     //変換一時保持配列にブリッジのトラックエントリ情報を変換しながら移動
                     foreach (id.Device.UserAuth.CTrackInfo wkSourceTrackInfo in sourceList)
                     {
+                        if (intConvertedCount >= intUpdateCount)
+                        {
+                            break;
+                        }
                         // Only No_Change, Add and Change entries are moved. Any other flag is
                         // skipped and does not take up a slot.
                         switch (wkSourceTrackInfo.EditFlag)
