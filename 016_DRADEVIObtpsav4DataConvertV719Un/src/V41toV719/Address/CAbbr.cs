@@ -52,10 +52,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V41toV719.Address
 
             //該当インデックス番号の抽出  
             V719.Device.Address.CAbbrCollection newDestlist = destList;
-            // Nothing is transferred unless at least two destination entries lie at or after the
-            // start index; for example, with 5 entries a start index of 4 fails the check and 0 is
+            // Nothing is transferred unless at least one destination entry lies at or after the
+            // start index; for example, with 5 entries a start index of 5 fails the check and 0 is
             // returned.
-            if (intStartIndex < newDestlist.Count - 1)
+            if (intStartIndex <= newDestlist.Count - 1)
             {
 
                 //変更ステータスフラグが「新規」と「更新」の配列番号を格納する
@@ -85,8 +85,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V41toV719.Address
                 if (intEditFlagCnt > 0)
                 {
                     // The Nth source entry that is enabled and flagged None, New or Updated is
-                    // written over the Nth collected destination index, so the two sequences must
-                    // line up one to one.
+                    // written over the Nth collected destination index; entries beyond the
+                    // collected indexes are not written.
                     foreach (V41.Device.Address.CAbbr source in sourceList)
                     {
                         switch (source.EditFlag)
@@ -94,11 +94,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V41toV719.Address
                             case V41.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case V41.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case V41.Device.Common.CEnumDefine.EEditFlag.Modified:
-                                if (IsEnableSendMode(source) == true)
+                                if (IsEnableSendMode(source) == true && intCnt < intEditFlagCnt)
                                 {
-                                    // If more source entries qualify than destination indexes were
-                                    // collected, this lookup runs past the end of the array and
-                                    // throws.
                                     V719.Device.Address.CAbbr dest = newDestlist[arrEditFlagIndex[intCnt]];
                                     ConvertItem(source, ref dest);
                                     intCnt++;
