@@ -50,10 +50,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V421toV719.Address
             int intCount = 0;
 
             DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address.CAbbrCollection destObj = destList;
-            // The strict less-than means a start index pointing at the last element, or beyond it,
-            // does nothing and returns zero. For example, with Count 5, a start index of 4 skips
-            // the whole method.
-            if (intStartIndex < destObj.Count - 1)
+            // A start index beyond the last element does nothing and returns zero. For example,
+            // with Count 5, a start index of 5 skips the whole method.
+            if (intStartIndex < destObj.Count)
             {
                 for (int i = intStartIndex; i <= destObj.Count - 1; i++)
                 {
@@ -86,12 +85,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V421toV719.Address
                             case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 //送信属性の判定
-                                if (CAbbr.IsEnableSendMode(sourceData))
+                                if (intCount < intKeyCount && CAbbr.IsEnableSendMode(sourceData))
                                 {
-                                    // Nothing here limits intCount to intKeyCount. The number of
-                                    // eligible source entries has to fit within the number of
-                                    // marked slots, or this index runs past the end of
-                                    // intKeyIndex.
+                                    // Once every marked slot has been used, the remaining
+                                    // eligible source entries are left unwritten.
                                     DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address.CAbbr destCunData = destObj[intKeyIndex[intCount]];
                                     // The slot object is changed in place through the ref
                                     // argument. That includes its EditFlag, which becomes the
