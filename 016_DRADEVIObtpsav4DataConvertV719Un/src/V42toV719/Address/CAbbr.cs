@@ -70,9 +70,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V42toV719.Address
             // The count is read once, and only existing slots are rewritten below, so destList
             // never grows or shrinks in this method.
             int destListCount = destList.Count;
-            // Nothing is refilled unless at least two slots lie at or after intStartIndex; with 5
-            // entries and a start of 4, the test 4 < 4 fails and 0 is returned.
-            if (intStartIndex < (destListCount - 1))
+            // Nothing is refilled unless at least one slot lies at or after intStartIndex; with 5
+            // entries and a start of 5, the test 5 < 5 fails and 0 is returned.
+            if (intStartIndex < destListCount)
             {
                 // Scans from intStartIndex through the last entry inclusive, so slots before the
                 // start index are never touched.
@@ -112,7 +112,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V42toV719.Address
                         {
                             // Source entries that IsEnableSendMode rejects are skipped without
                             // consuming a slot, matching the filtering in CreateCollection.
-                            if (IsEnableSendMode(source))
+                            if (IsEnableSendMode(source) && useCount < setCount)
                             {
                                 //送信対象の場合、変換してコレクションに追加
                                 //リストの差し替え
@@ -120,9 +120,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V42toV719.Address
                                 // _data is never null here, so ConvertItem overwrites the existing
                                 // object in destList in place rather than creating a new one.
                                 ConvertItem(source, ref _data);
-                                // Nothing checks useCount against setCount, so more qualifying
-                                // source entries than collected slots would index past the end of
-                                // iSource.
+                                // useCount is checked against setCount above, so qualifying source
+                                // entries beyond the collected slots are skipped.
                                 useCount += 1;
                             }
                         }
