@@ -51,9 +51,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V50toV719.Address
             int copyCount = 0;          // コピーした件数
             AddressV719.CAbbrCollection move_to_list = destList;
 
-            // The start index must be below Count - 1, so starting at the last row copies nothing
-            // and 0 is returned.
-            if (intStartIndex < move_to_list.Count - 1)
+            // The start index must be within the list; the last row may also be overwritten.
+            if (intStartIndex <= move_to_list.Count - 1)
             {
                 // 上書き可能な行を検索
                 for (int i = intStartIndex; i <= (move_to_list.Count - 1); ++i)
@@ -89,12 +88,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V50toV719.Address
                             (s.EditFlag == Add_v50_commn.CEnumDefine.EEditFlag.Registered))
                         {
                             // 送信先が有効な場合のみ処理を行う
-                            if (IsEnableSendMode(s))
+                            if (IsEnableSendMode(s) && copyCount < pointCnt)
                             {
                                 // Each accepted source entry takes the next collected row in
-                                // order. Nothing checks copyCount against pointCnt, so more
-                                // qualifying sources than free rows goes past the end of
-                                // pointIndex.
+                                // order. Once every collected row is used, remaining sources
+                                // are skipped.
                                 AddressV719.CAbbr cAbbr = move_to_list[pointIndex[copyCount]];
                                 // Because dest is not null here, the existing row object is
                                 // updated in place rather than replaced.
