@@ -48,9 +48,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V511stoV719.Address
             int ret = 0;
 
             DataObjectV719.Device.Address.CAbbrCollection addressList = destList;
-            // The scan runs only when the start index is before the last item. For example, with
+            // The scan runs only when the start index is within the list. For example, with
             // Count 5 and a start of 3, items 3 and 4 are checked.
-            if (intStartIndex < addressList.Count - 1)
+            if (intStartIndex <= addressList.Count - 1)
             {
                 for (int i = intStartIndex; i <= addressList.Count - 1; i++)
                 {
@@ -86,6 +86,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V511stoV719.Address
                             // also use up no slot.
                             if(IsEnableSendMode(source))
                             {
+                                if (ret >= targetCount)
+                                {
+                                    break;
+                                }
                                 // target is an existing item, so ConvertItem writes into it in
                                 // place and the list keeps the same object.
                                 var target = addressList[targetIndex[ret]];
@@ -97,7 +101,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V511stoV719.Address
                     }
                 }
             }
-            // Returns 0 when the start index is not before the last item or no Add/Update slot
+            // Returns 0 when the start index is not within the list or no Add/Update slot
             // exists.
             return ret;
         }
