@@ -68,9 +68,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V512stoV719.Address
 			int i;
 			//現在の件数
 			DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address.CAbbrCollection CommonList = destList;
-			// The strict comparison means a start index at or past the last position writes
-			// nothing and returns 0; with 5 entries, intStartIndex 4 is already skipped.
-			if (intStartIndex < (CommonList.Count - 1))
+			// A start index past the last position writes nothing and returns 0; with 5 entries,
+			// intStartIndex 4 is still processed.
+			if (intStartIndex <= (CommonList.Count - 1))
 			{
 				// Only destination entries flagged INSERT or UPDATE count as writable; other
 				// entries in the range are left untouched.
@@ -92,7 +92,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V512stoV719.Address
 				{
 					// Each eligible source entry is written to the next writable slot in order, so
 					// the nth eligible source goes to the nth slot; if there are more eligible
-					// sources than slots, the indexing runs past the end of paramArray.
+					// sources than slots, the extra sources are not written.
 					foreach (DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Address.CAbbr oneSource in sourceList)
 					{
 						//宛先＋グループ宛先帳		
@@ -106,7 +106,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V512stoV719.Address
 							case V512s.Device.Common.CEnumDefine.EEditFlag.Registered:
 							case V512s.Device.Common.CEnumDefine.EEditFlag.Appended:
 							case V512s.Device.Common.CEnumDefine.EEditFlag.Modified:
-								if (IsEnableSendMode(oneSource))
+								if (IsEnableSendMode(oneSource) && listCount < Count)
 								{
 									// The entry is converted in place, so the object already held
 									// by destList is modified rather than replaced.
