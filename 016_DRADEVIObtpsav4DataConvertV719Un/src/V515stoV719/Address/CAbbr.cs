@@ -56,9 +56,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V515stoV719.Address
             int intDestIndex = 0;
 
             DataObjectV719.Device.Address.CAbbrCollection utilityCollection = destList;
-            // The strict "Count - 1" test means nothing is moved when the start index is the last
-            // slot, or when the list has one entry or none; the method then returns 0.
-            if (intStartIndex < utilityCollection.Count - 1)
+            // Nothing is moved when the start index is past the last slot, or when the list is
+            // empty; the method then returns 0.
+            if (intStartIndex <= utilityCollection.Count - 1)
             {
                 for (int i = intStartIndex; i <= utilityCollection.Count - 1; i++)
                 {
@@ -88,14 +88,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V515stoV719.Address
                     {
                         CEnumDefine.EEditFlag eFlag = source.EditFlag;
                         // A source entry is only used if it is NoChange, Add or LicenseChange and
-                        // has a usable send mode. If more such entries exist than collected slots,
-                        // ia_Index is indexed past its end and an IndexOutOfRangeException is
-                        // thrown.
+                        // has a usable send mode. Once every collected slot has been filled, the
+                        // remaining entries are skipped.
                         if ((eFlag == CEnumDefine.EEditFlag.Registered)
                             || (eFlag == CEnumDefine.EEditFlag.Appended)
                             || (eFlag == CEnumDefine.EEditFlag.Modified))
                         {
-                            if (IsEnableSendMode(source))
+                            if (intDestIndex < intSourceIndex && IsEnableSendMode(source))
                             {
                                 DataObjectV719.Device.Address.CAbbr utility
                                     = utilityCollection[ia_Index[intDestIndex]];
