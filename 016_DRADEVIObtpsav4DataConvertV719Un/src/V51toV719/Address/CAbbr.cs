@@ -46,9 +46,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V51toV719.Address
 			int intArraySize = 0;
 			int intcnt = 0;
 
-			// Strict comparison: when intStartIndex is the last index or beyond, nothing is
+			// When intStartIndex is beyond the last index, nothing is
 			// collected or written and 0 is returned.
-			if( intStartIndex < destList.Count - 1)
+			if( intStartIndex <= destList.Count - 1)
 			{
 				//Delete or Modify Item's IDs
 				for( int i = intStartIndex; i <= destList.Count - 1; i++ )
@@ -84,7 +84,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V51toV719.Address
 						if( eFlag == CEnumDefineSource.EEditFlag.Appended ||
 							eFlag == CEnumDefineSource.EEditFlag.Registered || eFlag == CEnumDefineSource.EEditFlag.Registered )
 						{
-							if( IsEnableSendMode(source) )
+							if( IsEnableSendMode(source) && intcnt < intArraySize )
 							{
 								Abbr dest = destList[arrEditFlagIndex[intcnt]];
 								// Writes into the existing destination object in place. Fields
