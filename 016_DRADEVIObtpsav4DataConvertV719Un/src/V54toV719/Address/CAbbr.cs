@@ -59,9 +59,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V54toV719.Address
             int[] arrEditIndex = null;
             int intEditCount = 0;
             int intSendOffset = 0;
-            // Strict "less than Count - 1" means the scan is skipped when intStartIndex is the
-            // last index, so a single trailing entry is never reused and the method returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // The scan runs whenever intStartIndex is a valid index, including the last one.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -101,9 +100,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V54toV719.Address
                             {
                                 //宛先の個別項目のコンバート
                                 ret = destList;
-                                // There is no check of intSendOffset against intEditCount, so more
-                                // eligible source entries than saved slots runs past the end of
-                                // arrEditIndex.
+                                // Once every saved slot is filled, the remaining eligible source
+                                // entries are not converted.
+                                if (intSendOffset >= intEditCount)
+                                {
+                                    break;
+                                }
                                 DataObjectDest.Device.Address.CAbbr dest = ret[arrEditIndex[intSendOffset]];
                                 ConvertItem(source, ref dest);
                                 intSendOffset++;
