@@ -54,9 +54,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V55toV719.Address
             int commandCounter = 0;
             int bufsize = 0;
 
-            // With intStartIndex at Count - 1 or beyond nothing is scanned and 0 is returned, so a
-            // start on the last element is never processed.
-            if (intStartIndex < destList.Count - 1)
+            // With intStartIndex at Count or beyond nothing is scanned and 0 is returned.
+            if (intStartIndex < destList.Count)
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -84,11 +83,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V55toV719.Address
                             source.EditFlag == CEnumV55.EEditFlag.Appended ||
                             source.EditFlag == CEnumV55.EEditFlag.Appended)
                         {
-                            if (IsEnableSendMode(source))
+                            if (IsEnableSendMode(source) && commandCounter < bufsize)
                             {
                                 // The n-th accepted source overwrites the n-th recorded move slot;
-                                // if more sources qualify than slots were recorded, this index
-                                // runs past the array and throws.
+                                // sources that qualify after all recorded slots are used are
+                                // not written here.
                                 var dest = destList[arrCommandIndex[commandCounter]];
                                 ConvertItem(source, ref dest);
                                 commandCounter++;
