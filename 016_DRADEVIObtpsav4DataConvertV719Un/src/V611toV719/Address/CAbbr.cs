@@ -92,11 +92,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V611toV719.Address
                             (DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified == sourceItem.EditFlag) ||
                             (DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered == sourceItem.EditFlag))
                         {
-                            if (IsEnableSendMode(sourceItem))
+                            if (IsEnableSendMode(sourceItem) && (intMoveCount < intDelIndex))
                             {
-                                // Each accepted source entry takes the next collected slot. No
-                                // check compares the number of accepted entries with the number of
-                                // slots.
+                                // Each accepted source entry takes the next collected slot. Once
+                                // every collected slot is used, further entries are not moved.
                                 DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address.CAbbr destItem = destList[delIndex[intMoveCount]];
                                 // The existing destination object is overwritten field by field,
                                 // so fields ConvertItem does not set keep their old values.
