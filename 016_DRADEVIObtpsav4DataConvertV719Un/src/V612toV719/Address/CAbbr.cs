@@ -50,9 +50,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V612toV719.Address
 
             // dest list check
             V719.Device.Address.CAbbrCollection dest = destList;
-            // Only runs when intStartIndex is below the last index, so a start index equal to the
+            // Only runs when intStartIndex is at or below the last index, so a start index past the
             // last slot, or an empty dest list, moves nothing and returns 0.
-            if (intStartIndex < dest.Count - 1)
+            if (intStartIndex <= dest.Count - 1)
             {
                 // target condition check for dest list
                 for (int i = intStartIndex; i <= dest.Count - 1; i++)
@@ -87,11 +87,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V612toV719.Address
                             || sourceEditFlag == V612.Device.Common.CEnumDefine.EEditFlag.Modified
                             || sourceEditFlag == V612.Device.Common.CEnumDefine.EEditFlag.Deleted)
                         {
-                            if (IsEnableSendMode(source))
+                            if (IsEnableSendMode(source) && intCopyCounter < intCountNewItem)
                             {
                                 // Each accepted source takes the next recorded dest slot. If more
-                                // source items qualify than slots were found, this index runs past
-                                // the array.
+                                // source items qualify than slots were found, the extra items are
+                                // not moved.
                                 V719.Device.Address.CAbbr dest2 = dest[intAddNewIndex[intCopyCounter]];
                                 // Overwrites the existing dest item in place, so the list keeps
                                 // its positions and only the item's fields change.
