@@ -45,9 +45,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V62toV719.Address
             int[] updateIndex = null;
             int intCountU = 0;
             int intCountS = 0;
-            // When intStartIndex is at or past the last destination index, nothing is scanned and
-            // 0 is returned; a start on the very last element is skipped as well.
-            if (intStartIndex < (destList.Count - 1))
+            // When intStartIndex is past the last destination index, nothing is scanned and
+            // 0 is returned.
+            if (intStartIndex <= (destList.Count - 1))
             {
                 for (int intIndex = intStartIndex; intIndex <= (destList.Count - 1); intIndex++)
                 {
@@ -90,8 +90,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V62toV719.Address
                                 {
                                     continue;
                                 }
-                                // Relies on the number of qualifying source entries not exceeding
-                                // intCountU; one more would index past the end of updateIndex.
+                                // Once every collected slot is used, the remaining qualifying
+                                // source entries are not written.
+                                if (intCountS >= intCountU)
+                                {
+                                    break;
+                                }
                                 DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address.CAbbr destTemp = destList[updateIndex[intCountS]];
                                 // destTemp is non-null, so ConvertItem writes into the existing
                                 // list item rather than replacing it.
