@@ -17,7 +17,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V62toV719
         /// <summary>設定ファイルドメインの変換</summary>
         /// <param name="_Device">変換対象ドメイン情報</param>
         /// <returns>変換後のドメイン情報</returns>
-        public static DataObjectV719.CDevice DevicetoV719(DataObjectV719.CDevice _Device)
+        public static DataObjectV719.CDevice DevicetoV719(DataObjectV62.CDevice _Device)
         {
             DataObjectV719.CDevice _DeviceV719 = new DataObjectV719.CDevice();
 
