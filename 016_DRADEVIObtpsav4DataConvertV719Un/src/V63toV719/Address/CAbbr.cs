@@ -44,9 +44,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V63toV719.Address
             int intArray = 0;
             int returncount = 0;
             V719.Address.CAbbrCollection tmpColl = destList;
-            // Nothing is updated unless the start index is at least two below the destination
-            // count, so a start index at the last element or beyond returns zero.
-            if (intStartIndex < tmpColl.Count - 1)
+            // Nothing is updated unless the start index is within the destination list, so a
+            // start index beyond the last element returns zero.
+            if (intStartIndex <= tmpColl.Count - 1)
             {
                 // Collects, in order, the destination indexes whose edit flag is New or Other;
                 // these are the slots that source entries will overwrite.
@@ -78,11 +78,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V63toV719.Address
                             (tmpEditFlag == V63.Common.CEnumDefine.EEditFlag.Appended) ||
                             (tmpEditFlag == V63.Common.CEnumDefine.EEditFlag.Modified))
                         {
-                            if (IsEnableSendMode(source) == true)
+                            if (IsEnableSendMode(source) == true && returncount < intArray)
                             {
-                                // If more source entries qualify than slots were collected,
-                                // arrAction[returncount] runs past the end of the array and throws
-                                // IndexOutOfRangeException.
+                                // Once every collected slot has been filled, further qualifying
+                                // source entries are skipped.
                                 V719.Address.CAbbr dest = tmpColl[arrAction[returncount]];
                                 // The existing destination object is passed in, so ConvertItem
                                 // overwrites its fields in place rather than replacing it in the
