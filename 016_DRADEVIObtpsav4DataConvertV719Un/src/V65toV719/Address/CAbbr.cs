@@ -99,11 +99,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V65toV719.Address
                         {
                             case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended:
-                                if (IsEnableSendMode(sourceAbbr))
+                                if (intChangeCount < intIndexesIndex && IsEnableSendMode(sourceAbbr))
                                 {
-                                    // There is no check that intChangeCount stays below
-                                    // intIndexesIndex; more qualifying source entries than
-                                    // collected slots would index past the end of intIndexes.
+                                    // Writing stops once intChangeCount reaches intIndexesIndex;
+                                    // qualifying source entries beyond the collected slots are
+                                    // skipped.
                                     DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address.CAbbr destAbbr = destList[intIndexes[intChangeCount]];
                                     // Overwrites the existing destination object in place,
                                     // including its EditFlag, so the collection keeps the same
