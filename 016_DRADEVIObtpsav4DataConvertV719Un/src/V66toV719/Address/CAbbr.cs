@@ -58,9 +58,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V66toV719.Address
             int[] intEditNum = null;
             int intEditCount = 0;
             int intCount = 0;
-            // When intStartIndex is not below destList.Count - 1, no slots are collected and 0 is
+            // When intStartIndex is not below destList.Count, no slots are collected and 0 is
             // returned.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -88,12 +88,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V66toV719.Address
                         {
                             // The same send mode filter as CreateCollection, so both paths keep
                             // the same set of entries.
-                            if (IsEnableSendMode(abbr))
+                            if (IsEnableSendMode(abbr) && intCount < intEditCount)
                             {
                                 // The n-th eligible source entry goes into the n-th collected slot
-                                // and is written in place. There must be no more eligible source
-                                // entries than collected slots, or this index throws
-                                // IndexOutOfRangeException.
+                                // and is written in place. Eligible source entries beyond the
+                                // collected slots are not written.
                                 US.CAbbr toAbbr = destList[intEditNum[intCount]];
                                 ConvertItem(abbr, ref toAbbr);
                                 intCount++;
