@@ -57,7 +57,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V70toV719.Address
             DataObjectV719.Device.Address.CAbbrCollection colDestList = destList;
 
             //共通部で追加された分を除いた領域にデータがない場合はマージを行わない
-            if (intStartIndex < colDestList.Count - 1)
+            if (intStartIndex < colDestList.Count)
             {
                 //共通部で追加されたデータを除いて、「新規変更」と「削除」の短縮アドレスの件数分ループして、
                 //編集された短縮アドレスのコレクション和の位置を記録する
@@ -91,13 +91,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V70toV719.Address
                             (editFlag == CEnumDefine.EEditFlag.Modified))
                         {
                             //短縮アドレスの編集状況：講演者送信の場合は変換しない
-                            if (IsEnableSendMode(item))
+                            if (IsEnableSendMode(item) && intMovecount < intIndexCount)
                             {
                                 //編集状況："変更あり""新規""既存"の短縮アドレスをマージ対象として取得した位置情報から変換する
                                 DataObjectV719.Device.Address.CAbbr destAbbr = colDestList[intArrayDestIndex[intMovecount]];
-                                // Nothing stops the loop once every recorded slot is used, so more
-                                // qualifying source entries than recorded slots makes this index
-                                // run past the array.
+                                // Once every recorded slot is used, further qualifying source
+                                // entries are not merged.
                                 ConvertItem(item, ref destAbbr);
                                 intMovecount = intMovecount + 1;
                             }
@@ -106,8 +105,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V70toV719.Address
                 }
             }
 
-            // Number of destination slots overwritten; zero when the start index leaves fewer than
-            // two entries or no slot is flagged New or Delete.
+            // Number of destination slots overwritten; zero when the start index leaves no
+            // entries or no slot is flagged New or Delete.
             return intMovecount;
         }
 
