@@ -56,7 +56,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V716toV719.Address
             int iCountSucceed = 0;
 
             // In the Transfer-Destination Index Number, Search all Index numbers that become [Add or Edit].
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Only destination rows from intStartIndex onward count, and only ADD or EDT rows.
                 // Their positions are gathered in order so source entries can be written into them
@@ -101,12 +101,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V716toV719.Address
                             )
                         {
                             //fax extend mode will not transfer to device
-                            if (true == IsEnableSendMode(source))
+                            if (true == IsEnableSendMode(source) && iCountSucceed < iCountIndex)
                             {
                                 // The n-th accepted source entry fills the n-th gathered
-                                // destination row. Nothing checks iCountSucceed against
-                                // iCountIndex, so more accepted sources than slots indexes past
-                                // the end of iIndex.
+                                // destination row. Accepted sources beyond the gathered
+                                // slots are skipped.
                                 DataObjectV719.Device.Address.CAbbr dest = destList[iIndex[iCountSucceed]];
                                 // The existing destination object is overwritten in place. Fields
                                 // that ConvertItem does not set keep their old values.
@@ -119,7 +118,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V716toV719.Address
                 }
             }
 
-            // The source loop and the slot matching run only when intStartIndex is below
+            // The source loop and the slot matching run only when intStartIndex is at most
             // destList.Count - 1. Otherwise, including on an empty destList, the result is 0 and
             // nothing is changed.
             return iCountSucceed;
