@@ -73,9 +73,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV31.Address
 
             // 移行先のコレクション
             v3Address.CAbbrCollection DestCollection = destList;
-            // Scanning runs only when intStartIndex is below the last index, so a start at or past
-            // the last entry moves nothing and 0 is returned.
-            if (intStartIndex < DestCollection.Count - 1)
+            // Scanning runs only when intStartIndex is a valid index, so a start past the last
+            // entry moves nothing and 0 is returned.
+            if (intStartIndex < DestCollection.Count)
             {
                 // 移行対象となるアイテムのインデックスを取得
                 // 何も編集していない時はふくまない
@@ -121,11 +121,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV31.Address
                             case v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             case v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 // 移行可能な送信モードの場合のみ
-                                if (IsEnableSendMode(currentItem))
+                                if (intSetCounter < intObjectCounter && IsEnableSendMode(currentItem))
                                 {
                                     // Pairing is by position: the nth accepted source entry
-                                    // overwrites the nth target slot, so accepted entries must not
-                                    // outnumber the slots gathered in intObjectList.
+                                    // overwrites the nth target slot; accepted entries beyond the
+                                    // slots gathered in intObjectList are not written.
                                     v3Address.CAbbr target = DestCollection[intObjectList[intSetCounter]];
                                     ConvertItem(currentItem, ref target);
                                     // The counter advances only for written slots, so it is both
@@ -278,7 +278,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV31.Address
             CommLine.Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line;
             // 回線設定が「Line3」「Line4」の場合は「None」に変換
             if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3")
-                || source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4"))
+                || source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4"))
             {
                 CommLine.CommLine = "None";
             }
