@@ -63,7 +63,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV322.Address
 
 
             //始めに差分情報の編集状態が編集(2)，又は，削除(4)の情報を検索する。
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex < destList.Count)
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; ++i)
                 {
@@ -101,10 +101,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV322.Address
                             )
                         {
                             // SMB/WebDAVを除外する。
-                            if (IsEnableSendMode(item))
+                            if (IsEnableSendMode(item) && intRet < intDestCount)
                             {
-                                // intRet indexes the slot list, so more qualifying source entries
-                                // than collected slots would run past the end of alst_i.
+                                // intRet indexes the slot list; qualifying source entries beyond
+                                // the collected slots are not merged.
                                 DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.CAbbr dest = destList[alst_i[intRet]];
                                 // dest is not null here, so ConvertItem overwrites the existing
                                 // object in place and the list keeps the same instance.
