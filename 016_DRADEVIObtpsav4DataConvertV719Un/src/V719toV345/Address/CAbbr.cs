@@ -96,7 +96,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV345.Address
 						case V719.EEditFlag.Modified:
 						case V719.EEditFlag.Appended:
 						case V719.EEditFlag.Unchanged:
-							if (IsEnableSendMode(source))
+							if (IsEnableSendMode(source) && intMoveIndex < intChangedItemCount)
 							{
 								// 移動先のアイテムを取得する
 								V345.Address.CAbbr dest = destList[intMoveDestAbbrIndexs[intMoveIndex]];
@@ -242,7 +242,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV345.Address
 			destCommLine.IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo;
 			destCommLine.Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line;
 			if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") ||
-				source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4"))
+				source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4"))
 			{
 				destCommLine.CommLine = "None";
 			}
