@@ -67,7 +67,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV40.Address
             int intEditAddCount = 0;
 
             // 整合性チェック
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // [STEP-1] v4.0で変換可能なItemを調べる
                 for( int intAbbr = intStartIndex;intAbbr<= destList.Count - 1; intAbbr++)
@@ -113,7 +113,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV40.Address
                            (enum_EditFlag_v719 == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified))
                         {
                             // 送信モードが変換可能な場合のみ変換
-                            if (IsEnableSendMode(v719_abbr))
+                            if (intEditAddCount < intEditAbbrCount && IsEnableSendMode(v719_abbr))
                             {
                                 // The existing v4.0 object is passed in, so ConvertItem overwrites
                                 // it in place rather than creating a new one.
@@ -287,7 +287,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV40.Address
             info.FaxConfiguration.FaxCommonMode.CommLine.Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line;
             // Communication lines Line3 and Line4 are dropped in the older format.
             if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") ||
-                source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4"))
+                source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4"))
             {
                 // Line3、Line4は廃止する
                 info.FaxConfiguration.FaxCommonMode.CommLine.CommLine = "None";
