@@ -53,9 +53,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV42.Address
             List<int> freeIndexList = new List<int>();
             int moveCount = 0;
             CAbbrCollection target = destList;
-            // The range is only scanned when intStartIndex is below the last index, so a start at
-            // the last entry (or an empty list) moves nothing and returns 0.
-            if (intStartIndex < target.Count - 1)
+            // The range is only scanned when intStartIndex is within the list, so an empty list
+            // moves nothing and returns 0.
+            if (intStartIndex < target.Count)
             {
                 int lastIndex = target.Count - 1;
                 for (int index = intStartIndex; index <= lastIndex; index++)
@@ -80,8 +80,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV42.Address
                         {
                             if (IsEnableSendMode(source) == true)
                             {
-                                // moveCount indexes the free slots; more eligible sources than
-                                // free slots would run past the end of freeIndexList and throw.
+                                // moveCount indexes the free slots; once every free slot is
+                                // filled, the remaining sources are not moved.
+                                if (moveCount >= freeIndexList.Count)
+                                {
+                                    break;
+                                }
                                 DestAddress.CAbbr dest = target[freeIndexList[moveCount]];
                                 // Overwrites the existing entry in place, so the list keeps its
                                 // length and order; the entry's own EditFlag is replaced by the
@@ -213,7 +217,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV42.Address
             _CommLine.IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo;
             _CommLine.Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line;
             //[V71]追加 4Line_NoneLine_Fax_DS_T2008_042対応
-            if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") || source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4"))
+            if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") || source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4"))
             {
                 _CommLine.CommLine = "None";
             }
