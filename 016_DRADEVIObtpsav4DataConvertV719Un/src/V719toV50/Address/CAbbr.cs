@@ -65,7 +65,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV50.Address
             int j = 0;
 
             // 全部が更新の時には、処理無し
-            if (intStartIndex >= destList.Count - 1)
+            if (intStartIndex > destList.Count - 1)
             {
                 return j;
             }
@@ -96,11 +96,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV50.Address
                     case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered:
                     case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Deleted:
                         // _SendMode(送信モード)　は「Device：透過Box送信」「 IP-FAX、SIP-FAX」のみではない
-                        if (IsEnableSendMode(sourceItem))
+                        if (IsEnableSendMode(sourceItem) && j < ModifiedCount)
                         {
                             // j counts up with each refilled slot. If more source entries qualify
-                            // than slots were collected, this indexing throws
-                            // IndexOutOfRangeException.
+                            // than slots were collected, the rest are not written.
                             CAbbrV50 tgtItem = destList[EditFlagModifiedIndexs[j]];
                             // tgtItem is the object held in destList, so it is changed in place
                             // and the list itself is not touched.
@@ -271,7 +270,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV50.Address
             // When the condition matches, CommLine becomes "None". Otherwise it keeps the value
             // dest already had, because the source CommLine is not copied in that case.
             if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") ||
-                source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4"))
+                source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4"))
             {
                 _newCommLine.CommLine = "None";
             }
