@@ -61,10 +61,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV51.Address
 
             //変更分の位置を検索し、数をカウントする。
             DRADEVIO.bt.psa.v4.DataObjectV51.Device.Address.CAbbrCollection destLimitStart = destList;
-            // The scan runs only when intStartIndex is below Count - 1. For example, with Count 5
-            // a start index of 4 or more skips everything and the method returns 0, even if slot 4
-            // is Add or Del.
-            if (intStartIndex < destLimitStart.Count - 1)
+            // The scan runs only when intStartIndex is below Count. For example, with Count 5
+            // a start index of 5 or more skips everything and the method returns 0.
+            if (intStartIndex < destLimitStart.Count)
             {
                 for (int i = intStartIndex ; i <= destLimitStart.Count - 1; i++)
                 {
@@ -93,13 +92,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV51.Address
                         case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered:
                         case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
                         case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.NotRegistered:
-                            if (IsEnableSendMode(item))
+                            if (IsEnableSendMode(item) && count < datumCount)
                             {
                                 // The k-th accepted source entry overwrites the k-th Add or Del
                                 // slot in place, because dest already refers to an element of
-                                // destList. This indexing assumes the accepted source entries are
-                                // no more than datumCount; if there are more, datum[count] runs
-                                // past the end and throws IndexOutOfRangeException.
+                                // destList. Accepted source entries beyond datumCount are not
+                                // written.
                                 DRADEVIO.bt.psa.v4.DataObjectV51.Device.Address.CAbbr dest = destLimitStart[datum[count]];
                                 ConvertItem(item, ref dest);
                                 count++;
