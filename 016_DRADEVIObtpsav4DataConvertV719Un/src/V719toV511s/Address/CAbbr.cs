@@ -99,7 +99,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV511s.Address
             V511sAbbrCollection _destList = destList;
 
             // MFPからアドレス、カウントが取得ができていれば、差分を計算する
-            if (intStartIndex < (_destList.Count - 1))
+            if (intStartIndex < _destList.Count)
             {
                 // 送信アドレス帳の移動先として使用できる位置のチェック
                 for (int i = intStartIndex; i <= (_destList.Count - 1); i++)
@@ -137,11 +137,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV511s.Address
 
                             // A skipped send mode uses no slot, so the next valid entry takes the
                             // same free position.
-                            if (IsEnableSendMode(source))
+                            if (IsEnableSendMode(source) && cntRenew < cntMove)
                             {
-                                // Slots are filled in the order they were found; the number of
-                                // valid source entries must not exceed cntMove, or moveIndex is
-                                // read past its end.
+                                // Slots are filled in the order they were found; valid source
+                                // entries beyond cntMove are not written.
                                 V511sAbbr dest = _destList[moveIndex[cntRenew]];
                                 ConvertItem(source, ref dest);
                                 cntRenew++;
