@@ -49,9 +49,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV515s.Address
             int[] intNoDataIndexArray = null;
             int cnt = 0;
             int intCount = 0;
-            // When the start index is at or past the last slot, nothing is moved and 0 is
-            // returned; note that a start on the very last slot also returns early.
-            if (intStartIndex >= destList.Count - 1)
+            // When the start index is past the last slot, nothing is moved and 0 is
+            // returned.
+            if (intStartIndex >= destList.Count)
             {
                 return intCount;
             }
@@ -90,11 +90,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV515s.Address
                         flg == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified ||
                         flg == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered)
                     {
-                        if (IsEnableSendMode(source))
+                        if (IsEnableSendMode(source) && intCount < cnt)
                         {
-                            // Each accepted source fills the next free slot in order. intCount is
-                            // not checked against cnt, so more accepted sources than free slots
-                            // would index past the array.
+                            // Each accepted source fills the next free slot in order. Once every
+                            // free slot is used, further accepted sources are skipped.
                             DataObjectV515s.Device.Address.CAbbr dest = destList[intNoDataIndexArray[intCount]];
                             // The slot object is overwritten in place, so destList sees the change
                             // without reassignment.
