@@ -52,10 +52,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV53.Address
             int intCountAdd = 0;    // カウント
             int intCountNext = 0;   // カウント
 
-            // The scan runs only when intStartIndex is below the last index. With Count 10 it runs
-            // for a start of 0 to 8; a start of 9 or more, or an empty list, returns 0 with
+            // The scan runs only when intStartIndex is within the list. With Count 10 it runs
+            // for a start of 0 to 9; a start of 10 or more, or an empty list, returns 0 with
             // nothing changed.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // 新規項目数を求める
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -90,10 +90,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV53.Address
                             case _V719.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case _V719.Device.Common.CEnumDefine.EEditFlag.Modified:
                             case _V719.Device.Common.CEnumDefine.EEditFlag.Appended:
-                                // The number of qualifying source entries must not exceed
-                                // intCountAdd; there is no bound check, so one extra entry indexes
-                                // past intIndexAdd and throws.
-                                if (IsEnableSendMode(item))
+                                // Qualifying source entries beyond intCountAdd are not written.
+                                if (IsEnableSendMode(item) && intCountNext < intCountAdd)
                                 {
                                     // 対応項目のみ
                                     _V53.Device.Address.CAbbr org = destList[intIndexAdd[intCountNext]];
