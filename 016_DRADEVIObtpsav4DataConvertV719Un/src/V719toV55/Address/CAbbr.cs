@@ -55,7 +55,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV55.Address
             V55Entity.CAbbrCollection list = destList;
 
             // 同期
-            if (intStartIndex < list.Count - 1)
+            if (intStartIndex <= list.Count - 1)
             {
                 for (int index = intStartIndex; index <= list.Count - 1; index++)
                 {
@@ -89,9 +89,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV55.Address
                             // step with the collection built there.
                             if (IsEnableSendMode(item))
                             {
-                                // If there are more matching source entries than collected
-                                // indexes, editingTarget[cnt] runs past the end and throws
-                                // IndexOutOfRangeException.
+                                // Stops once every collected index has been used, so surplus
+                                // source entries are not paired with any destination entry.
+                                if (cnt >= _convertTagine) break;
                                 V55Entity.CAbbr target = list[editingTarget[cnt]];
                                 CAbbr.ConvertItem(item, ref target);
                                 cnt++;
