@@ -82,7 +82,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV60.Address
                 if (editrec > 0)
                 {
                     // ÏXðsíØítOÌàÌð±êæèÏ·é
-                    for (int anItemIndex = 0; anItemIndex <= sourceList.Count - 1; anItemIndex++)
+                    for (int anItemIndex = 0; anItemIndex <= sourceList.Count - 1 && convertcnt < editrec; anItemIndex++)
                     {
                         // ÏX±
                         switch (sourceList[anItemIndex].EditFlag)
