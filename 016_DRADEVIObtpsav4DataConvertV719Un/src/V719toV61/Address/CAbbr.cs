@@ -50,9 +50,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV61.Address
             //移動先で追加分（＋、×）のデータのインデックスを取得する。
             DRADEVIO.bt.psa.v4.DataObjectV61.Device.Address.CAbbrCollection wkAbbr = destList;
 
-            // This test is strict: when intStartIndex is the last index or later, nothing is
-            // scanned and 0 is returned, even if that last entry is an added one.
-            if (intStartIndex < wkAbbr.Count - 1)
+            // When intStartIndex is past the last index, nothing is scanned and 0 is returned.
+            if (intStartIndex < wkAbbr.Count)
             {
                 for (int intIdx = intStartIndex; intIdx <= wkAbbr.Count - 1; intIdx++)
                 {
@@ -81,7 +80,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV61.Address
                         {
                             case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
-                                if (IsEnableSendMode(source))
+                                if (IsEnableSendMode(source) && intCnt < intAddCnt)
                                 {
                                     //V61に変換
                                     DRADEVIO.bt.psa.v4.DataObjectV61.Device.Address.CAbbr drAbbr = wkAbbr[intAddIdx[intCnt]];
@@ -91,8 +90,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV61.Address
                                     ConvertItem(source, ref drAbbr);
 
                                     // intCnt rises only for sources that are actually converted;
-                                    // once it equals intAddCnt, intAddIdx[intCnt] is out of range,
-                                    // so an eligible source past that point raises an exception.
+                                    // once it equals intAddCnt, eligible sources past that point
+                                    // are not written.
                                     intCnt++;
                                 }
                                 break;
