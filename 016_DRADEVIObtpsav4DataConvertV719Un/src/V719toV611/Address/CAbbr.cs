@@ -63,9 +63,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV611.Address
             int[] tmpNo = null;
             int flagCount = 0;
             int moveCounter = 0;
-            // The strict less-than means nothing is moved when the start index is the last slot or
-            // beyond, so a single remaining slot is never reused and zero is returned.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is moved when the start index is beyond the last slot, and zero is returned.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int ii = intStartIndex; ii <= destList.Count - 1; ii++)
                 {
@@ -97,12 +96,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV611.Address
                     if (sourceFlag == COMMONv71.CEnumDefine.EEditFlag.Registered || sourceFlag == COMMONv71.CEnumDefine.EEditFlag.Appended
                         || sourceFlag == COMMONv71.CEnumDefine.EEditFlag.Modified)
                     {
-                        if (IsEnableSendMode(abbr))
+                        if (moveCounter < flagCount && IsEnableSendMode(abbr))
                         {
                             // The n-th qualifying source entry overwrites the n-th flagged slot in
-                            // place. If more entries qualify than there are flagged slots,
-                            // tmpNo[moveCounter] runs past the end and throws
-                            // IndexOutOfRangeException.
+                            // place. Entries beyond the number of flagged slots are not written.
                             ABBRv61.CAbbr dest = destList[tmpNo[moveCounter]];
                             ConvertItem(abbr, ref dest);
                             moveCounter++;
