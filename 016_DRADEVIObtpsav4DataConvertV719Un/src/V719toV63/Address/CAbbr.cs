@@ -42,9 +42,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV63.Address
             int cnt = 0;
             int i;
             DataObjectV63.Device.Address.CAbbrCollection desList = destList;
-            // With intStartIndex at or past the last index nothing is scanned and 0 is returned;
-            // e.g. Count 5 and start 4 skip the block.
-            if (intStartIndex < desList.Count - 1)
+            // With intStartIndex past the last index nothing is scanned and 0 is returned;
+            // e.g. Count 5 and start 5 skip the block.
+            if (intStartIndex <= desList.Count - 1)
             {
                 // 変更フラグがONの数を取得
                 for (i = intStartIndex; i <= desList.Count - 1; i++)
@@ -75,12 +75,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV63.Address
                             case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 // Entries with a send mode the older model cannot take use up no
                                 // slot, so cnt only counts written entries.
-                                if (IsEnableSendMode(source))
+                                if (IsEnableSendMode(source) && cnt < updFlagCnt)
                                 {
                                     // Source entries are matched to collected slots in order; e.g.
                                     // slots at 2 and 5 take the first and second qualifying source
-                                    // entries. More qualifying entries than slots would index past
-                                    // updFlagCount.
+                                    // entries. Qualifying entries beyond the slots are not written.
                                     DataObjectV63.Device.Address.CAbbr desAbbr = desList[updFlagCount[cnt]];
                                     // ConvertItem fills this existing object in place, keeping its
                                     // position in destList.
