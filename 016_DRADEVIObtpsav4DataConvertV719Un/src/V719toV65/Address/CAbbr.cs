@@ -92,12 +92,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV65.Address
                         {
                             // Fax-type entries are skipped here as well, so they take up no slot
                             // and do not advance intRetConvert.
-                            if (IsEnableSendMode(item))
+                            if (intRetConvert < intWkIndex && IsEnableSendMode(item))
                             {
                                 // intRetConvert is both the count of entries written and the index
-                                // of the next free slot. If more source entries qualify than free
-                                // slots were found, wkIndex[intRetConvert] goes past the end of
-                                // the array.
+                                // of the next free slot. Once every free slot has been used, the
+                                // remaining source entries are not written.
                                 DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address.CAbbr dest =
                                     destList[wkIndex[intRetConvert]];
                                 // ConvertItem overwrites the existing destination object in place,
