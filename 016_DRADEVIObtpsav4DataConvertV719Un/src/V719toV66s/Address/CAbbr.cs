@@ -56,9 +56,9 @@ public static DataObject666SP.CAbbrCollection CreateCollection(DataObject719.CAb
             int intInArray = 0;
             int intArrDestIndexCnt = 0;
 
-            // Nothing is moved unless at least two destination slots lie at or after the start
-            // index; for example with Count 5, a start index of 4 or more returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is moved unless at least one destination slot lies at or after the start
+            // index; for example with Count 5, a start index of 5 or more returns 0.
+            if (intStartIndex < destList.Count)
             {
                 // Create custom Index-Array
                 DataObject666SP.CAbbrCollection iAbbrCreateDest = destList;
@@ -99,11 +99,10 @@ public static DataObject666SP.CAbbrCollection CreateCollection(DataObject719.CAb
                         {
                             // The same send-mode filter as CreateCollection keeps the two paths
                             // consistent about which entries reach the older model.
-                            if(IsEnableSendMode(source))
+                            if(IsEnableSendMode(source) && intInArray < intArrDestIndexCnt)
                             { 
-                                // No bound check against intArrDestIndexCnt here: more accepted
-                                // source items than collected slots runs past the end of the index
-                                // array and throws.
+                                // Once every collected slot has been filled, further accepted
+                                // source items are not copied.
                                 DataObject666SP.CAbbr dest = destList[intArrDestIndex[intInArray]];
                                 ConvertItem(source, ref dest);
                                 intInArray++;
