@@ -64,10 +64,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV67.Address
 
             //対応する値(連携You型のデータ)の入っている配列が登録するデータ(本体型のデータ)のindex配列よりも長い場合
             DataObjectV67.Device.Address.CAbbrCollection destAbbrList = destList;
-            // Nothing is written unless at least two slots lie at or after intStartIndex; with
-            // intStartIndex equal to Count - 1 the single last slot is not considered and the
-            // method returns 0.
-            if (intStartIndex < destAbbrList.Count - 1)
+            // Nothing is written unless at least one slot lies at or after intStartIndex; with
+            // intStartIndex at or past Count no slot is considered and the method returns 0.
+            if (intStartIndex <= destAbbrList.Count - 1)
             {
                 //連携Youのデータ配列内からEditflagが２件・４件のデータのindex配列に格納数を作成
                 for (int i = intStartIndex; i <= destAbbrList.Count - 1; i++)
@@ -111,11 +110,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV67.Address
                             case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 //送信モードが「レガシー」、「PCFax」の場合はスキップ
-                                if (IsEnableSendMode(sourceData))
+                                if (IsEnableSendMode(sourceData) && intEditCount < intCount)
                                 {
-                                    // This assumes there are at least as many flagged slots as
-                                    // eligible source entries; more sources than slots runs past
-                                    // the end of Numberarray.
+                                    // Eligible source entries beyond the flagged slots are not
+                                    // written.
                                     DataObjectV67.Device.Address.CAbbr DestItem = destAbbrList[Numberarray[intEditCount]];
                                     ConvertItem(sourceData, ref DestItem); intEditCount++;
                                 }
