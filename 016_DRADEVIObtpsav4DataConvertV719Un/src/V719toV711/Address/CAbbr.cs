@@ -96,7 +96,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV711.Address
                         // flagged Add or Edit are never placed into a slot.
                         if (edtFlg == V719Common.CEnumDefine.EEditFlag.Registered || edtFlg == V719Common.CEnumDefine.EEditFlag.Deleted || edtFlg == V719Common.CEnumDefine.EEditFlag.Registered)
                         {
-                            if (IsEnableSendMode(item))
+                            if (add_cnt < arrstIndex && IsEnableSendMode(item))
                             {
                                 // The n-th eligible source item with a usable send mode goes into
                                 // the n-th Add or Edit slot, in slot order.
