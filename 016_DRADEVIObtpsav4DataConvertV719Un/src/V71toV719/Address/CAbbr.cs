@@ -58,7 +58,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V71toV719.Address
             //これは、入らない可能性がある列が一枚でもあると新列を作成するインデックスがずれるため
             //EditFlag.NewとEditFlags.Changeの列への
 
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Only entries already marked New or Change are targets; entries with other flags
                 // keep their position and contents.
@@ -97,11 +97,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V71toV719.Address
                             case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NoChange:
                             case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified:
-                                if (IsEnableSendMode(source))
+                                if (IsEnableSendMode(source) && intChangeCount < intAddCount)
                                 {
                                     // intChangeCount picks the next target slot. If more source
-                                    // entries are accepted than slots were collected, this index
-                                    // runs past the end of intTargetIndex.
+                                    // entries are accepted than slots were collected, the rest are
+                                    // not written.
                                     DataObjectV719.Device.Address.CAbbr destIndex = destList[intTargetIndex[intChangeCount]];
                                     // Overwrites the existing destination object in place, since
                                     // destIndex is not null; the list keeps the same element.
