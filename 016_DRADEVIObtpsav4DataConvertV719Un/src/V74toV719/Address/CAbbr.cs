@@ -119,7 +119,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V74toV719.Address
                         {
 
                             // 送信種別のチェック
-                            if (IsEnableSendMode(_Abbr))
+                            if (IsEnableSendMode(_Abbr) && intMoveOrCopyIndex < intCountBeforeMove)
                             {
                                 // A non-null tmpAbbr makes ConvertItem fill the existing object,
                                 // so the list element is updated without being reassigned.
