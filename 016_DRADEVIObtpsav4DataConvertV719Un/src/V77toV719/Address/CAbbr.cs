@@ -66,7 +66,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V77toV719.Address
             int j = 0;
 
             //変更先からAbbrの候補を探す(FETCH = FEして変更されていない、UPDATE=FEして変更されている、INSERT=FEしていない)
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int index = intStartIndex; index <= destList.Count - 1; index++)
                 {
@@ -99,12 +99,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V77toV719.Address
                             case KCV.EEditFlag.Deleted:
                             case KCV.EEditFlag.Appended:
                                 //保存対象のみ（DB保存しないとかあるので）
-                                if (IsEnableSendMode(source))
+                                if (IsEnableSendMode(source) && i < j)
                                 {
                                     // The source entries are placed into the collected slots in
                                     // order. If more source entries qualify than slots were found,
-                                    // array[i] runs past the end and throws
-                                    // IndexOutOfRangeException.
+                                    // the entries left over once every slot is used are skipped.
                                     DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address.CAbbr destItem = destList[array[i]];
                                     ConvertItem(source, ref destItem);
                                     // i is advanced only after a successful write, so the return
