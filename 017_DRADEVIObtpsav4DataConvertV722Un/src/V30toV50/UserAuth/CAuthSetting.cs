@@ -138,6 +138,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV50.UserAuth
                     int num = source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1;
                     for (index = 0; index <= num; index++)
                     {
+                        destActiveDirectoryDomainInfo = null;
                         single2.ActiveDirectoryDomainInfoList.Add(UserAuth.CAuthSetting.ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[index], ref destActiveDirectoryDomainInfo));
                     }
 
@@ -206,7 +207,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV50.UserAuth
                     // up to slot 20 inclusive. For example, Active Directory with 3 domains leaves
                     // the index at 5, so slots 5 to 20 are added as blanks, 16 entries, for a
                     // total of 20.
-                    if (authenticationServerInfoIndex < 20)
+                    if (authenticationServerInfoIndex <= 20)
                     {
                         for (index = authenticationServerInfoIndex; index <= 20; index++)
                         {
