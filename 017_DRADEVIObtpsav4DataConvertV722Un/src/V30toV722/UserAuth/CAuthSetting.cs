@@ -134,9 +134,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV722.UserAuth
 
                 for (i = 0; i <= tLoopCount; i++)
                 {
-                    // A null ref is passed once, so the first entry is freshly allocated. The same
-                    // instance is then reused through the ref for every later entry, and that one
-                    // object is added repeatedly.
+                    // A null ref is passed for every entry, so each entry is freshly allocated and
+                    // added as its own object.
+                    tActiveDirectoryDomainInfo = null;
                     tServerSetting.ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[i], ref tActiveDirectoryDomainInfo));
                 }
 
@@ -190,9 +190,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV722.UserAuth
 
                 // Blank entries fill the remaining indices up to 20 inclusive. With no server this
                 // gives indices 1 to 20, which is 20 entries. After the main entry plus 19 domains
-                // tLoopCount2 is 21, so nothing is added. The bound is 20, so when tLoopCount2 is
-                // exactly 20 the check skips a single pad.
-                if (tLoopCount2 < 20)
+                // tLoopCount2 is 21, so nothing is added. When tLoopCount2 is exactly 20 a single
+                // pad is added for index 20.
+                if (tLoopCount2 <= 20)
                 {
                     for (i = tLoopCount2; i <= 20; i++)
                     {
