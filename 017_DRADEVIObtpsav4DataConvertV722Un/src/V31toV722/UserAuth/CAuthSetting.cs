@@ -85,11 +85,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V31toV722.UserAuth
 			}
 			if ( source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend  )
 			{
-				objDestNasFunctionLimit.EnablePrint2 = "All";
+				objDestNasFunctionLimit.EnablePrintSend2 = "All";
 			}
 			else
 			{
-				objDestNasFunctionLimit.EnablePrint2 = "Off";
+				objDestNasFunctionLimit.EnablePrintSend2 = "Off";
 			}
 			if ( source.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend  )
 			{
@@ -99,8 +99,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V31toV722.UserAuth
 			{
 				objDestNasFunctionLimit.EnableFaxSend2 = "Off";
 			}
-			// Any value set earlier for EnablePrint2 is replaced here, so the print flag decides
-			// the final EnablePrint2.
 			if ( source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint  )
 			{
 				objDestNasFunctionLimit.EnablePrint2 = "All";
@@ -171,7 +169,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V31toV722.UserAuth
 			}
 
 			// 初期レコードを追加
-			if (intCons < 20)
+			if (intCons <= 20)
 			{
 				// Pads the list with blank entries whose Index runs from intCons up to 20, so the
 				// list always ends at Index "20". Example: one Ntlm entry gives intCons 2, which
