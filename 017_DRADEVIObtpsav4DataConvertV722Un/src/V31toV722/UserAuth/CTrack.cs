@@ -48,9 +48,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V31toV722.UserAuth
 
 
 			// The loop body runs at most once, because both exits break; it serves as a guarded
-			// block that is skipped when intStartIndex is at or past the second-to-last cache
+			// block that is skipped when intStartIndex is past the last cache
 			// entry.
-			while (intStartIndex < destList.Count - 1)
+			while (intStartIndex <= destList.Count - 1)
 			{
 				// キャッシュデータの中からget対象データ（編集フラグが2か4）を抽出する
 				intModified = 0;
@@ -85,9 +85,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V31toV722.UserAuth
 				intConverted = 0;
 				// Source entries flagged Noop, Analyzed or Deleted are written into the collected
 				// cache slots in order, so the nth such source entry fills the nth collected slot.
-				// The number of such entries must not exceed the number of collected slots.
+				// Such entries beyond the collected slots are not written.
 				for (int intIndex = 0; intIndex <= sourceList.Count - 1; intIndex++)
 				{
+					if (intConverted >= intModified)
+					{
+						break;
+					}
 					switch (sourceList[intIndex].EditFlag)
 					{
 						case CEnumDefine.EEditFlag.Registered:
