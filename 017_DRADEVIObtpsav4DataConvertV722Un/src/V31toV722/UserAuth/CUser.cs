@@ -41,9 +41,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V31toV722.UserAuth
             Int32 intConvertCountAfterAdd = 0;
             Int32 intResultCount = 0;
 
-            // The strict less-than skips the work when intStartIndex is the last index, so a start
-            // on the final slot fills nothing and returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // The work runs whenever intStartIndex is at or before the last index, so a start on
+            // the final slot is still filled.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (Int32 intLoop = intStartIndex; intLoop <= destList.Count - 1; intLoop++)
                 {
@@ -60,13 +60,16 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V31toV722.UserAuth
                     }
                 }
                 // Source and destination are paired by order: the n-th eligible source item goes
-                // into the n-th collected slot. If more source items qualify than slots were
-                // collected, intLoopIndex is read past its end and an IndexOutOfRangeException is
-                // thrown.
+                // into the n-th collected slot. Source items beyond the collected slots are not
+                // written.
                 if (intConvertCountAfterAdd > 0)
                 {
                     foreach (V31.Device.UserAuth.CUserInfo item in sourceList)
                     {
+                        if (intResultCount >= intConvertCountAfterAdd)
+                        {
+                            break;
+                        }
                         switch (item.EditFlag)
                         {
                             case V31.Device.Common.CEnumDefine.EEditFlag.Registered:
