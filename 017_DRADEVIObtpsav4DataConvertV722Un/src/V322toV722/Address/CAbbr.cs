@@ -53,9 +53,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V322toV722.Address
 
             var destList1 = destList; // to avoid ssia9524
 
-            // It returns 0 when intStartIndex is at or past the last index. A start on the last
-            // element is therefore never handled, even if that element is editable.
-            if (intStartIndex >= (destList1.Count - 1))
+            // It returns 0 when intStartIndex is past the last index.
+            if (intStartIndex > (destList1.Count - 1))
             {
                 return intReturn;
             }
@@ -88,11 +87,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V322toV722.Address
                 // give 7 as the last slot written.
                 if (editFlag == DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted || editFlag == DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered || editFlag == DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered)
                 {
-                    if (IsEnableSendMode((item)))
+                    if (IsEnableSendMode((item)) && iIndex < iEditCount)
                     {
-                        // Slots are used in the order they were found. If there are more eligible
-                        // source entries than slots, aryEditIndex runs out and an
-                        // IndexOutOfRangeException is thrown.
+                        // Slots are used in the order they were found. Eligible source entries
+                        // beyond the last slot are not written.
                         var temp = destList1[aryEditIndex[iIndex]];
                         // The existing dest object is updated in place, so the entry in destList
                         // changes directly.
