@@ -120,6 +120,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V322toV722.UserAuth
             serverSetting.ActiveDirectoryDomainInfoList = new DataObjectV722.Device.UserAuth.Parameter.CActiveDirectoryDomainInfoList();
             for (i = 0; i <= source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1; i++)
             {
+                activeDirectoryDomainInfo = null;
                 serverSetting.ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[i], ref activeDirectoryDomainInfo));
             }
 
@@ -165,8 +166,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V322toV722.UserAuth
             // server entries, cntIndex is 1 and 20 blanks are added. With ActiveDirectory and 3
             // domains, cntIndex is 5, so 16 blanks (5 to 20) follow the 4 real entries, giving 20.
             // With 19 or more domains, cntIndex is 21 and nothing is added. With exactly 18
-            // domains, cntIndex is 20, the test is false and the list holds 19 entries.
-            if (cntIndex < 20)
+            // domains, cntIndex is 20 and one blank is added, giving 20.
+            if (cntIndex <= 20)
             {
                 for (i = cntIndex; i <= 20; i++)
                 {
