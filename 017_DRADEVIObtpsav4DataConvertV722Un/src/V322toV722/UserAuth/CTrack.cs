@@ -39,10 +39,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V322toV722.UserAuth
             int index = 0;
             int nLoop = 0;
 
-            // Nothing is written unless at least two destination items lie past the start index.
-            // For example, with 5 items a start index of 3 passes (3 < 4), while a start index of
-            // 4 returns 0 even though item 4 exists.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written unless the start index lies within the destination list.
+            // For example, with 5 items a start index of 4 passes (4 < 5), while a start index of
+            // 5 returns 0.
+            if (intStartIndex < destList.Count)
             {
                 for (index = intStartIndex; index <= destList.Count - 1; index++)
                 {
@@ -79,10 +79,14 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V322toV722.UserAuth
                 {
                     // Source items flagged None, Add or Replace are paired in order with the
                     // collected destination slots. The n-th such source item goes to the n-th
-                    // matching destination index. If there are more of these source items than
-                    // slots, targetIndex[nLoop] runs past the end and throws.
+                    // matching destination index. Such source items beyond the slots are not
+                    // written.
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.CTrackInfo EachObject_loopVariable in sourceList)
                     {
+                        if (nLoop >= targetIndexCount)
+                        {
+                            break;
+                        }
                         switch (EachObject_loopVariable.EditFlag)
                         {
                             #region Using_None_Add_Replace
