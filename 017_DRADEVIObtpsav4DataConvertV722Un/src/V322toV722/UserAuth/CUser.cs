@@ -74,6 +74,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V322toV722.UserAuth
                 {
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.CUserInfo EachObject_loopVariable in sourceList)
                     {
+                        if (nLoop >= targetIndexCount)
+                        {
+                            break;
+                        }
+
                         switch (EachObject_loopVariable.EditFlag)
                         {
                             #region Using_None_Add_Replace
@@ -83,7 +88,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V322toV722.UserAuth
                             case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 // The n-th source user flagged None, Add or Replace overwrites the
                                 // n-th matching destination slot in place. If there are more
-                                // source users than slots, the index runs out of range.
+                                // source users than slots, the extra source users are not written.
                                 CUser.ConvertItem(EachObject_loopVariable, destList[targetIndex[nLoop]], oAppOption);
                                 nLoop += 1;
                                 break;
