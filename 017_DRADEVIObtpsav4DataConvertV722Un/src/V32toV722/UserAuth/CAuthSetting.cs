@@ -179,8 +179,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V32toV722.UserAuth
 
             // The padding loop runs to 20 inclusive, so the list ends with 20 entries. For
             // example, Ntlm adds one entry and leaves the counter at 2, and padding then adds
-            // indexes 2 through 20. With a counter of 20 nothing is added.
-            if (intCreateCount < 20)
+            // indexes 2 through 20. With a counter of 21 nothing is added.
+            if (intCreateCount <= 20)
             {
                 for (i = intCreateCount; i <= 20; i++)
                 {
