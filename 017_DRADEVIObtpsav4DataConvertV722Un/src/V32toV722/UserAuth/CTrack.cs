@@ -51,9 +51,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V32toV722.UserAuth
             //for文用にすり替え
             DataObjectV722.Device.UserAuth.CTrackInfoCollection tempDest = destList;
 
-            // Strictly less than Count minus one means a start index at the last element, or a
-            // list of one or none, converts nothing and returns 0.
-            if (intStartIndex < tempDest.Count - 1)
+            // A start index past the last element, or an empty list, converts nothing and
+            // returns 0.
+            if (intStartIndex < tempDest.Count)
             {
                 #region 更新・削除を行うべきインスタンスを取得し、インデックスを記憶する
                 //更新・削除対象を取得する
@@ -94,6 +94,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V32toV722.UserAuth
                     //インスタンスの対象にして記憶していたインスタンスを変換し、コレクションを更新する
                     foreach (DataObjectV32.Device.UserAuth.CTrackInfo sourceItem in sourceList)
                     {
+                        if (j >= intUpdateOrDeleteCounter)
+                        {
+                            break;
+                        }
                         DataObjectV32.Device.Common.CEnumDefine.EEditFlag enmEditFlag = sourceItem.EditFlag;
                         // Only Reference, Update and Create source items consume a slot; each one
                         // fills the next collected dest index in turn.
@@ -101,8 +105,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V32toV722.UserAuth
                             || enmEditFlag == DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                             || enmEditFlag == DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended)
                         {
-                            // If more source items qualify than slots were collected, the array
-                            // index goes out of range and this throws.
+                            // If more source items qualify than slots were collected, the rest
+                            // are not written.
                             ConvertItem(sourceItem, tempDest[intArrayUpdateOrDelete[j]]);
                             j++;
                         }
