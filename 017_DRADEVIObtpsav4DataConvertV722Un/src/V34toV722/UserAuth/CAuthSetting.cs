@@ -128,6 +128,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V34toV722.UserAuth
 			// creates a new entry and does not reuse one object.
 			for (intCounter = 0; intCounter <= source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1; intCounter++)
 			{
+				objVD = null;
 				objServerSetting.ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[intCounter], ref objVD));
 			}
 
@@ -174,7 +175,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V34toV722.UserAuth
 			}
 
 			//データをリストに設定(MFPの情報が無い場合は空データを登録)
-			if (intCurrentListNumber < 20)
+			if (intCurrentListNumber <= 20)
 			{
 				for (intCounter = intCurrentListNumber; intCounter <= 20; intCounter++)
 				{
