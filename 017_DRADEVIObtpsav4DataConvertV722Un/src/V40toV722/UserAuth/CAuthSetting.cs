@@ -205,8 +205,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V40toV722.UserAuth
 
             // The remaining slots are padded up to slot 20 inclusive. With the primary entry plus
             // 3 domains, index is 5 and slots 5 through 20 are added, 16 blanks in all. When index
-            // is 20 or more, nothing is padded.
-            if (index < 20)
+            // is more than 20, nothing is padded.
+            if (index <= 20)
             {
                 for (int iCount = index; iCount <= 20; iCount++)
                 {
