@@ -80,7 +80,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V40toV722.UserAuth
             V40.Device.Common.CEnumDefine.EEditFlag sourceEditFlag;
 
             // 初期化チェック
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // 設定追加判定（残量チェックループ）
                 for (int index = intStartIndex; index <= destList.Count - 1; index++)
@@ -118,6 +118,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V40toV722.UserAuth
                     // 設定
                     foreach (V40.Device.UserAuth.CTrackInfo src in sourceList)
                     {
+                        if (addIndex >= iRemainCount)
+                        {
+                            break;
+                        }
                         sourceEditFlag = src.EditFlag;
                         switch (sourceEditFlag)
                         {
@@ -127,10 +131,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V40toV722.UserAuth
                             case V40.Device.Common.CEnumDefine.EEditFlag.Modified:
                             case V40.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 {
-                                    // Fills the next open slot in place. If there are more
-                                    // qualifying source tracks than open slots,
-                                    // aryAddIndex[addIndex] goes out of range and throws
-                                    // IndexOutOfRangeException.
+                                    // Fills the next open slot in place. Qualifying source
+                                    // tracks beyond the open slots are not placed.
                                     ConvertItem(src, destList[aryAddIndex[addIndex]]);
 
                                     addIndex += 1;
@@ -142,7 +144,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V40toV722.UserAuth
             }
 
             // Returns the number of source tracks placed in this call. It is 0 when the start
-            // index is at or past the last dest element, or when no open slot exists.
+            // index is past the last dest element, or when no open slot exists.
             return addIndex;
         }
 
