@@ -76,6 +76,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V42toV722.Address
                     // goes to the first collected index, the second to the next, and so on.
                     foreach (V42Address.CAbbr source in sourceList)
                     {
+                        if (iMatch_Counter >= iCheck_Counter)
+                            break;
                         switch (source.EditFlag)
                         {
                             case V42Common.CEnumDefine.EEditFlag.Registered:
