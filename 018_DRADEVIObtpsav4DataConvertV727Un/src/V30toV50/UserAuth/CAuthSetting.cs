@@ -104,9 +104,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV50.UserAuth
             objServerSetting.ActiveDirectoryDomainInfoList = new v4.DataObjectV50.Device.UserAuth.Parameter.CActiveDirectoryDomainInfoList();
             for (i = 0; i <= source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1; i++)
             {
-                // The same objADDomainInfo reference is passed on every pass. It is null only on
-                // the first call, when ConvertList creates it, and later calls write into that
-                // same instance.
+                // objADDomainInfo is reset to null on every pass, so ConvertList creates a new
+                // instance for each entry.
+                objADDomainInfo = null;
                 objServerSetting.ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[i], ref objADDomainInfo));
             }
             //<<認証サーバー情報リスト>>
@@ -162,7 +162,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV50.UserAuth
             // the indexes from iIndex through 20 inclusive. With Nds or Ntlm, index 1 is already
             // used, so indexes 2..20 are added, giving twenty entries. With no server entry,
             // iIndex stays 1 and twenty blank entries indexed 1..20 are added.
-            if (iIndex < 20)
+            if (iIndex <= 20)
             {
                 for (i = iIndex; i <= 20; i++)
                 {
