@@ -76,9 +76,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV727.UserAuth
                 oFLimit.EnablePrint2 = "Off";
 
 
-            // Reused for every element of the loop below: the same instance is refilled and added
-            // each time, so all entries of ActiveDirectoryDomainInfoList refer to one object
-            // holding the last domain's values.
+            // Reset for every element of the loop below, so each entry of
+            // ActiveDirectoryDomainInfoList is a separate object holding its own domain's values.
             v4.DataObjectV727.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo oADomainInfo = null;
 
             oServerSetting.ServerType = source.AuthMode.ServerSetting.ServerType;
@@ -93,6 +92,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV727.UserAuth
             // nothing.
             for (Counter = 0; Counter <= (source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1); Counter++)
             {
+                oADomainInfo = null;
                 oServerSetting.ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[Counter], ref oADomainInfo));
             }
             // Next free slot number in AuthenticationServerInfoList. The list is padded to slot
@@ -134,7 +134,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV727.UserAuth
             }
             // Pads with empty entries numbered oIndex to 20, e.g. oIndex 2 adds slots 2 to 20 (19
             // entries). When 19 domains were added oIndex is 21 and nothing is padded.
-            if (oIndex < 20)
+            if (oIndex <= 20)
             {
                 for (Counter = oIndex; Counter <= 20; Counter++)
                 {
