@@ -47,10 +47,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV727.UserAuth
             int intTargetCount = 0;
             int intCount = 0;
 
-            // Nothing is moved unless at least two destination slots remain past the start index;
-            // with a start index equal to the last index the method returns 0 even if that slot is
-            // Edited or Added.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is moved unless at least one destination slot remains from the start index.
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Collects, in ascending order, the destination indexes whose flag is Edited or
                 // Added; only those slots are overwritten later.
@@ -83,6 +81,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV727.UserAuth
                     // overwrites the n-th collected slot.
                     foreach (v3.DataObjectV30.Device.UserAuth.CTrackInfo sourceData in sourceList)
                     {
+                        if (intCount >= intTargetCount) break;
                         switch (sourceData.EditFlag)
                         {
                             case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified:
