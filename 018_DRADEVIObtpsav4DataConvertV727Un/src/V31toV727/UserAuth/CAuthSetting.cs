@@ -171,8 +171,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V31toV727.UserAuth
                     // Empty entries fill Index values Count through 20, so the list usually ends
                     // with 20 entries. Examples: no server gives entries 1..20; Nds or Ntlm gives
                     // 1 entry plus 2..20; AD with 3 domains gives 4 entries plus 5..20. When Count
-                    // reaches 20 or more, nothing is padded.
-                    if (Count < 20)
+                    // exceeds 20, nothing is padded.
+                    if (Count <= 20)
                     {
                         for (i = Count; i <= 20; i++)
                         {
