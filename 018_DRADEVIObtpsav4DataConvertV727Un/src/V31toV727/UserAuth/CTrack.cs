@@ -79,7 +79,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V31toV727.UserAuth
                         DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag enmEditFlag =
                             Data.EditFlag;
                         // Only source groups flagged None, Create or Error are moved. Each one
-                        // fills the next collected slot, so it needs a matching slot in index.
+                        // fills the next collected slot; the move stops when no slot is left.
                         if (// 参照
                             enmEditFlag == DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
                             // 作成
@@ -91,6 +91,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V31toV727.UserAuth
                         {
                             // ConvertItem writes into the existing destination object, so the
                             // collection itself is changed even though nothing is returned here.
+                            if (intReadIndex >= n)
+                            {
+                                break;
+                            }
                             ConvertItem(Data, destList[index[intReadIndex]]);
                             intReadIndex += 1;
                         }
