@@ -79,10 +79,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.Address
 
             DataObjectV727.Device.Address.CAbbrCollection work = destList;
 
-            // The method only runs when at least two destination entries lie at or after the start
-            // index. With intStartIndex equal to Count - 1, or a destList holding a single entry,
-            // nothing is moved and 0 is returned.
-            if (intStartIndex < (work.Count - 1))
+            // The method only runs when at least one destination entry lies at or after the start
+            // index.
+            if (intStartIndex < work.Count)
             {
 
                 // --------------
@@ -109,9 +108,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.Address
                 if (intPointer > 0)
                 {
 
-                    // Source items fill the recorded slots one by one. Nothing here stops at
-                    // intPointer, so if more source items qualify than slots were found, reading
-                    // intDeleteIndex past its end throws IndexOutOfRangeException.
+                    // Source items fill the recorded slots one by one. Once intPointer slots are
+                    // filled, further qualifying source items are not written.
                     foreach (DataObjectV322.Device.Address.CAbbr source in sourceList)
                     {
                         // Only NEW, NON and UPD items are written into a slot. Source items
@@ -121,7 +119,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.Address
                             case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified:
-                                if (IsEnableSendMode(source))
+                                if (IsEnableSendMode(source) && (intSourcePointer < intPointer))
                                 {
                                     // The existing destination object is overwritten in place, so
                                     // destList keeps its order and count. Fields that ConvertItem
