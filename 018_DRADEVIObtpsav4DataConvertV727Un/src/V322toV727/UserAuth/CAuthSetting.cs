@@ -121,6 +121,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.UserAuth
             dest.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList = new v727Parameter.CActiveDirectoryDomainInfoList();
             for (loop = 0; loop <= source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1; loop++)
             {
+                destList = null;
                 dest.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[loop], ref destList));
             }
 
@@ -177,7 +178,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.UserAuth
             // holds exactly twenty. For example, ActiveDirectory with 3 domains fills indexes 1 to
             // 4, iCount is 5, and indexes 5 to 20 are added as sixteen blanks. With 19 or more
             // domains iCount is 21 and nothing is added.
-            if (iCount < 20)
+            if (iCount <= 20)
             {
                 for (loop = iCount; loop <= 20; loop++)
                 {
