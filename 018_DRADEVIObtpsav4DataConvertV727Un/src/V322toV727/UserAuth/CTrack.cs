@@ -56,9 +56,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.UserAuth
             int[] intEditIndex = null;
             int intEditDataCount = 0;
             int intChangeCount = 0;
-            // Indexes are compared against Count - 1. With a Count of 5, a start index of 4 or
+            // Indexes are compared against Count - 1. With a Count of 5, a start index of 5 or
             // more skips all work, and the method returns 0.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 //==================================================
                 //  ①編集状態が'追加'及び'変更'の対象データ件数分を取得
@@ -89,9 +89,14 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.UserAuth
                 {
                     // Source items are paired with the collected destination slots purely by
                     // order. The first accepted source item fills intEditIndex[0], the next fills
-                    // intEditIndex[1], and so on. No ID is matched.
+                    // intEditIndex[1], and so on; once every slot is filled the rest are not
+                    // written. No ID is matched.
                     foreach (V322.Device.UserAuth.CTrackInfo oSource in sourceList)
                     {
+                        if (intChangeCount >= intEditDataCount)
+                        {
+                            break;
+                        }
                         switch (oSource.EditFlag)
                         {
                             // None is accepted here as well as Add and Change, so an unedited
