@@ -179,9 +179,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V32toV727.UserAuth
 
             // The list is padded with empty entries up to index 20. With one primary server and
             // three domains, the counter is 5 and entries 5 through 20 are added, giving 20 in
-            // total. If the counter is exactly 20, nothing is padded even though index 20 would be
-            // free.
-            if (intAuthSerCount < 20)
+            // total. If the counter is exactly 20, only the entry for index 20 is padded.
+            if (intAuthSerCount <= 20)
             {
                 for (idx = intAuthSerCount; idx <= 20; idx++)
                 {
