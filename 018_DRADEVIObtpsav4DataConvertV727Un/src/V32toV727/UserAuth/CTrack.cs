@@ -60,7 +60,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V32toV727.UserAuth
             int i = 0;
             int result = 0;
             // 比較： ソース - 変更対象外 （計算変更対象数）
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int idx2 = intStartIndex; idx2 <= destList.Count - 1; idx2++)
                 {
@@ -85,10 +85,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V32toV727.UserAuth
             if (i > 0)
             {
                 // Each source item flagged None, Update or NoChange takes the next slot in diff.
-                // If there are more such source items than slots, diff[result] throws
-                // IndexOutOfRangeException.
+                // Such source items beyond the slots are not written.
                 foreach (V32TrackInfo source in sourceList)
                 {
+                    if (result >= i)
+                    {
+                        break;
+                    }
                     V32EditFlag enmEditFlag = source.EditFlag;
                     if (enmEditFlag == V32EditFlag.Registered || enmEditFlag == V32EditFlag.Modified || enmEditFlag == V32EditFlag.Registered)
                     {
