@@ -2,8 +2,10 @@ using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;
 using Xunit;
 using V20 = DRADEVIO.bt.psa.v2.DataObject.Device;
 using V711 = DRADEVIO.bt.psa.v4.DataObjectV711.Device;
+using V40 = DRADEVIO.bt.psa.v4.DataObjectV40.Device;
 using V20toV711 = DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V20toV711;
 using V711toV20 = DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV20;
+using V40toV711 = DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V40toV711;
 
 namespace DataConvertCs.Tests
 {
@@ -29,6 +31,31 @@ namespace DataConvertCs.Tests
             Assert.Equal("sales@example.com", back.Address.AbbrCollection[0].SendConfiguration.AddressInfo.EmailMode.ToInfo);
             Assert.Equal("alice", back.Authentication.UserCollection[0].AuthUserSetting.UserName);
             Assert.Equal("10", back.Authentication.TrackCollection[0].TrackSetting.TrackID);
+        }
+
+        [Fact]
+        public void V40ActiveDirectoryDomainsGoUpToV711()
+        {
+            // Server authentication against Active Directory with 18 domains: each domain keeps
+            // its own entry, and the server list (main entry, 18 domains) is padded to 20.
+            var data = new V40.CDeviceData();
+            data.Authentication.AuthSetting.AuthMode.AuthType = "Server";
+            data.Authentication.AuthSetting.AuthMode.ServerSetting.ServerType = "ActiveDirectory";
+            for (int i = 1; i <= 18; i++)
+            {
+                var domain = new V40.UserAuth.Parameter.CActiveDirectoryDomainInfo();
+                domain.Index = i.ToString();
+                domain.ActiveDirectoryDomain = "dom" + i + ".example";
+                data.Authentication.AuthSetting.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Add(domain);
+            }
+
+            V711.CDeviceData v711 = V40toV711.CConvertDevice.DataDatatoV711(data, new CAppOption());
+
+            var server = v711.Authentication.AuthSetting.AuthMode.ServerSetting;
+            Assert.Equal("dom1.example", server.ActiveDirectoryDomainInfoList[0].ActiveDirectoryDomain);
+            Assert.Equal("dom18.example", server.ActiveDirectoryDomainInfoList[17].ActiveDirectoryDomain);
+            Assert.Equal(20, server.AuthenticationServerInfoList.Count);
+            Assert.Equal("20", server.AuthenticationServerInfoList[19].Index);
         }
     }
 }
