@@ -221,9 +221,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV422.Address
             commLine.IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo;
             commLine.Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line;
             // Line is copied first, then CommLine is set to "None" when the source Line is "Line3"
-            // or the source CommLine is "Line4"; otherwise the destination CommLine keeps whatever
+            // or "Line4"; otherwise the destination CommLine keeps whatever
             // value it already had.
-            if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") || source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4"))
+            if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") || source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4"))
             {
                 commLine.CommLine = "None";
             }
