@@ -248,7 +248,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV34.Address
                         // Equals is called on the source values, so both must be non-Nothing or a
                         // NullReferenceException is thrown. Line is copied unchanged above; only
                         // the CommLine value becomes None.
-                        if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") ||  source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4"))
+                        if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") ||  source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4"))
                         {
                             destObject.FaxConfiguration.FaxCommonMode.CommLine.CommLine = "None";
                         }
