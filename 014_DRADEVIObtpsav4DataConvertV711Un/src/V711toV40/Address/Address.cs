@@ -257,7 +257,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV40.Address
 
 							dest.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo;
 							dest.FaxConfiguration.FaxCommonMode.CommLine.Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line;
-							if ((source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") == true)  || (source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") == true))
+							if ((source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") == true)  || (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") == true))
 							{
 								dest.FaxConfiguration.FaxCommonMode.CommLine.CommLine = "None"; //3,4に設定されている場合、Noneにする（CF2-2049 2012.02.23）
 							}
