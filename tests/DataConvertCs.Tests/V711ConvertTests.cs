@@ -1,11 +1,13 @@
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;
 using Xunit;
 using V20 = DRADEVIO.bt.psa.v2.DataObject.Device;
+using V30 = DRADEVIO.bt.psa.v3.DataObjectV30.Device;
 using V711 = DRADEVIO.bt.psa.v4.DataObjectV711.Device;
 using V40 = DRADEVIO.bt.psa.v4.DataObjectV40.Device;
 using V20toV711 = DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V20toV711;
 using V711toV20 = DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV20;
 using V40toV711 = DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V40toV711;
+using V711toV30 = DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV30;
 
 namespace DataConvertCs.Tests
 {
@@ -56,6 +58,20 @@ namespace DataConvertCs.Tests
             Assert.Equal("dom18.example", server.ActiveDirectoryDomainInfoList[17].ActiveDirectoryDomain);
             Assert.Equal(20, server.AuthenticationServerInfoList.Count);
             Assert.Equal("20", server.AuthenticationServerInfoList[19].Index);
+        }
+
+        [Fact]
+        public void V711FaxEntryOnLine4GoesDownToV30AsOnLine3()
+        {
+            V711.CDeviceData v711 = V20toV711.CConvertDevice.DataDatatoV711(V20Sample.NewData(true), new CAppOption(), false);
+            V711.Address.Parameter.CCommLine line = v711.Address.AbbrCollection[0].FaxConfiguration.FaxCommonMode.CommLine;
+            line.IsAutoInfo = true;
+            line.Line = "Line4";
+
+            V30.CDeviceData v30 = V711toV30.CConvertDevice.DataDataToV30(v711, new CAppOption());
+
+            // Line3 and Line4 are unknown to V3.x and become "None", which V3.1 stores as Auto on Line1.
+            Assert.Equal("Line1", v30.Address.AbbrCollection[0].FaxConfiguration.FaxCommonMode.CommLine.Line);
         }
     }
 }
