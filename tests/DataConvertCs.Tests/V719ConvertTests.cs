@@ -30,5 +30,25 @@ namespace DataConvertCs.Tests
             Assert.Equal("alice", back.Authentication.UserCollection[0].AuthUserSetting.UserName);
             Assert.Equal("10", back.Authentication.TrackCollection[0].TrackSetting.TrackID);
         }
+
+        [Fact]
+        public void V30ServerListWithEighteenDomainsIsPaddedToTwenty()
+        {
+            var data = new DRADEVIO.bt.psa.v3.DataObjectV30.Device.CDeviceData();
+            data.Authentication.AuthSetting.AuthMode.AuthType = "Server";
+            data.Authentication.AuthSetting.AuthMode.ServerSetting.ServerType = "ActiveDirectory";
+            for (int i = 2; i <= 19; i++)
+            {
+                var domain = new DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo();
+                domain.Index = i.ToString();
+                data.Authentication.AuthSetting.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Add(domain);
+            }
+
+            V719.CDeviceData v719 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V30toV719.CConvertDevice.DataDatatoV719(data, new CAppOption(), false);
+
+            var servers = v719.Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList;
+            Assert.Equal(20, servers.Count);
+            Assert.Equal("20", servers[19].Index);
+        }
     }
 }
