@@ -281,9 +281,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV322.Address
             // 2012/03/26 DRANENEX ADD START
             // ３回線認証対応FAX
             if ((source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3")) ||
-                (source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4")))
+                (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4")))
             {
-                // When the source line is Line3, or the source CommLine is Line4, the destination
+                // When the source line is Line3 or Line4, the destination
                 // CommLine becomes "None".
                 replace.FaxConfiguration.FaxCommonMode.CommLine.CommLine = "None";
             }
