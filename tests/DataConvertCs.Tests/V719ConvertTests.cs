@@ -50,5 +50,26 @@ namespace DataConvertCs.Tests
             Assert.Equal(20, servers.Count);
             Assert.Equal("20", servers[19].Index);
         }
+
+        [Fact]
+        public void V719FaxOnLine4WithAutoGoesDownWithoutLine4()
+        {
+            V719.CDeviceData v719 = V20toV719.CConvertDevice.DataDatatoV719(V20Sample.NewData(fax: true), new CAppOption(), false);
+            var commLine = v719.Address.AbbrCollection[0].FaxConfiguration.FaxCommonMode.CommLine;
+            commLine.IsAutoInfo = true;
+            commLine.Line = "Line4";
+
+            // V3.x keeps "no line" as Auto on Line1, the later versions as Auto on None.
+            var v31 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV31.CConvertDevice.DataDataToV31(v719, new CAppOption());
+            Assert.Equal("Line1", v31.Address.AbbrCollection[0].FaxConfiguration.FaxCommonMode.CommLine.Line);
+            var v32 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV32.CConvertDevice.DataDataToV32(v719, new CAppOption());
+            Assert.Equal("Line1", v32.Address.AbbrCollection[0].FaxConfiguration.FaxCommonMode.CommLine.Line);
+            var v42 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV42.CConvertDevice.DataDataToV42(v719, new CAppOption());
+            Assert.Equal("None", v42.Address.AbbrCollection[0].FaxConfiguration.FaxCommonMode.CommLine.Line);
+            var v422 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV422.CConvertDevice.DataDataToV422(v719, new CAppOption());
+            Assert.Equal("None", v422.Address.AbbrCollection[0].FaxConfiguration.FaxCommonMode.CommLine.Line);
+            var v50 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV50.CConvertDevice.DataDataToV50(v719, new CAppOption(), false);
+            Assert.Equal("None", v50.Address.AbbrCollection[0].FaxConfiguration.FaxCommonMode.CommLine.Line);
+        }
     }
 }
