@@ -172,8 +172,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V40toV727.UserAuth
             // Pads the list with empty entries numbered serverNo to 20. For example, Active
             // Directory with 3 domains gives 1 primary entry plus 3 domain entries, serverNo
             // becomes 5, and slots 5 to 20 are added, for 20 entries in all. With exactly 18
-            // domains serverNo reaches 20 and nothing is appended.
-            if (serverNo < 20)
+            // domains serverNo reaches 20 and only slot 20 is appended.
+            if (serverNo <= 20)
             {
                 for (i = serverNo; i <= 20; i++)
                 {
