@@ -1,9 +1,11 @@
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;
 using Xunit;
 using V20 = DRADEVIO.bt.psa.v2.DataObject.Device;
+using V31 = DRADEVIO.bt.psa.v3.DataObjectV31.Device;
 using V722 = DRADEVIO.bt.psa.v4.DataObjectV722.Device;
 using V20toV722 = DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V20toV722;
 using V722toV20 = DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20;
+using V31toV722 = DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V31toV722;
 
 namespace DataConvertCs.Tests
 {
@@ -29,6 +31,39 @@ namespace DataConvertCs.Tests
             Assert.Equal("sales@example.com", back.Address.AbbrCollection[0].SendConfiguration.AddressInfo.EmailMode.ToInfo);
             Assert.Equal("alice", back.Authentication.UserCollection[0].AuthUserSetting.UserName);
             Assert.Equal("10", back.Authentication.TrackCollection[0].TrackSetting.TrackID);
+        }
+
+        [Fact]
+        public void ActiveDirectoryWithEighteenDomainsKeepsEachDomainAndTwentyServers()
+        {
+            var data = V20Sample.NewData();
+            data.Authentication.AuthSetting.AuthMode.AuthType = "Server";
+            var server = data.Authentication.AuthSetting.AuthMode.ServerSetting;
+            server.ServerType = "ActiveDirectory";
+            for (int i = 1; i <= 18; i++)
+            {
+                var domain = new V20.UserAuth.Parameter.CActiveDirectoryDomainInfo();
+                domain.Index = (i + 1).ToString();
+                domain.ActiveDirectoryDomain = "domain" + i;
+                server.ActiveDirectoryDomainInfoList.Add(domain);
+            }
+
+            var v722 = V20toV722.CConvertDevice.DataDatatoV722(data, new CAppOption(), false).Authentication.AuthSetting.AuthMode.ServerSetting;
+
+            Assert.Equal("domain1", v722.ActiveDirectoryDomainInfoList[0].ActiveDirectoryDomain);
+            Assert.Equal(20, v722.AuthenticationServerInfoList.Count);
+        }
+
+        [Fact]
+        public void V31ServerPrintSendLimitGoesToPrintSend()
+        {
+            var data = new V31.CDeviceData();
+            data.Authentication.AuthSetting.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = false;
+
+            var limit = V31toV722.CConvertDevice.DataDatatoV722(data, new CAppOption()).Authentication.AuthSetting.AuthMode.ServerSetting.FunctionLimit;
+
+            Assert.Equal("All", limit.EnablePrintSend2);
+            Assert.Equal("Off", limit.EnablePrint2);
         }
     }
 }

@@ -31,5 +31,26 @@ namespace DataConvertCs.Tests
             Assert.Equal("alice", back.Authentication.UserCollection[0].AuthUserSetting.UserName);
             Assert.Equal("10", back.Authentication.TrackCollection[0].TrackSetting.TrackID);
         }
+
+        [Fact]
+        public void ActiveDirectoryWithEighteenDomainsKeepsEachDomainAndTwentyServers()
+        {
+            var data = V20Sample.NewData();
+            data.Authentication.AuthSetting.AuthMode.AuthType = "Server";
+            var server = data.Authentication.AuthSetting.AuthMode.ServerSetting;
+            server.ServerType = "ActiveDirectory";
+            for (int i = 1; i <= 18; i++)
+            {
+                var domain = new V20.UserAuth.Parameter.CActiveDirectoryDomainInfo();
+                domain.Index = (i + 1).ToString();
+                domain.ActiveDirectoryDomain = "domain" + i;
+                server.ActiveDirectoryDomainInfoList.Add(domain);
+            }
+
+            var v727 = V20toV727.CConvertDevice.DataDatatoV727(data, new CAppOption(), false).Authentication.AuthSetting.AuthMode.ServerSetting;
+
+            Assert.Equal("domain1", v727.ActiveDirectoryDomainInfoList[0].ActiveDirectoryDomain);
+            Assert.Equal(20, v727.AuthenticationServerInfoList.Count);
+        }
     }
 }
