@@ -127,7 +127,7 @@ Public Class CAuthSetting
                     End If
 
                     ' V20最大数まで足りない場合は追加する
-                    If intSeq < 20 Then
+                    If intSeq <= 20 Then
                         ' Pads with blank entries numbered from intSeq through 20. Example: Nds or
                         ' Ntlm leaves intSeq at 2, so 19 blanks are added for 20 entries in all.
                         For intIndex = intSeq To 20
