@@ -245,7 +245,7 @@ Namespace V34toV611
 							' to 20 are all blank. With Active Directory and 3 domain entries,
 							' intIndex is 5, so blanks 5 to 20 are added and the list holds 20
 							' entries.
-							If (intIndex < 20) Then
+							If (intIndex <= 20) Then
 								' Each blank slot gets only its number as Index. The other fields
 								' stay at their defaults.
 								For i = intIndex To 20

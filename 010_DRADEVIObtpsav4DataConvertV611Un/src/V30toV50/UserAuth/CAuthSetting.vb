@@ -169,7 +169,7 @@ Public Class CAuthSetting
                     End If
 
                     ' 19まで設定が無ければ空インデックスで設定する.
-                    If countCheck < 20 Then
+                    If countCheck <= 20 Then
                         ' Padding runs from countCheck to 20 inclusive. Example: one default
                         ' server leaves countCheck at 2, so 19 empty entries with Index "2" to
                         ' "20" are added, 20 in all. When Active Directory adds 19 domains,

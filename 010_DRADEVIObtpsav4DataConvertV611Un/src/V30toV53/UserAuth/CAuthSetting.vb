@@ -139,7 +139,7 @@ Namespace V30toV53.UserAuth
                         ' Pads with empty records numbered intRecord through 20. For example, NDS
                         ' leaves intRecord at 2 and adds slots 2 to 20, giving 20 records. A
                         ' non-server setting gets 20 empty records, numbered 1 to 20.
-                        If intRecord < 20 Then
+                        If intRecord <= 20 Then
                             For i As Integer = intRecord To 20
                                 Dim iserverInfo As New v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 iserverInfo.Index = i.ToString()

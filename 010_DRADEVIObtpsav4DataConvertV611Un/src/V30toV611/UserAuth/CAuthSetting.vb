@@ -140,7 +140,7 @@ Namespace V30toV611.UserAuth
                         ' Placeholders take indices nDomainCnt through 20 inclusive, each with
                         ' only Index set. With no server entry, that means 20 placeholders
                         ' numbered 1 to 20.
-                        If nDomainCnt < 20 Then
+                        If nDomainCnt <= 20 Then
                             For i = nDomainCnt To 20
                                 oServerInfo = New v4.DataObjectV611.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 ' Index is stored as text.

@@ -141,7 +141,7 @@ Namespace V31toV53.UserAuth
                         ' leave ncount at 2, so indices 2 to 20 are added and the list holds 20
                         ' entries. With no server type matched, ncount stays 1 and all 20 entries
                         ' are placeholders.
-                        If ncount < (20) Then
+                        If ncount <= (20) Then
                             Dim objServerInfo As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             For i = ncount To 20
                                 objServerInfo = New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo

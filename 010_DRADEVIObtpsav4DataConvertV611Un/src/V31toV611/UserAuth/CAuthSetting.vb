@@ -143,7 +143,7 @@ Public Class CAuthSetting
                     End If
 
                     'まだ20件分詰まっていない場合
-                    If iIndex < 20 Then
+                    If iIndex <= 20 Then
                         For iCnt = iIndex To 20
                             Dim tmp As New CAuthenticationServerInfo
                             ' The index is stored as text.

@@ -157,7 +157,7 @@ Namespace V322toV53.UserAuth
                         End If
 
                         '残りの空きエントリを追加
-                        If iIndexOrder < 20 Then
+                        If iIndexOrder <= 20 Then
                             ' Placeholders carry only an Index, from iIndexOrder through 20
                             ' inclusive; all other fields keep their defaults.
                             For iIndex = iIndexOrder To 20

@@ -151,7 +151,7 @@ Namespace V322toV611.UserAuth
                         ' Pads with placeholders whose Index runs from intStart to 20. Example:
                         ' ActiveDirectory with 3 domains gives 4 entries and intStart 5, then
                         ' placeholders 5 to 20, 20 entries in total.
-                        If intStart < 20 Then                     ' 16.1.22 UpGrade
+                        If intStart <= 20 Then                     ' 16.1.22 UpGrade
                             For intForCount = intStart To 20      ' 16.1.22 UpGrade
                                 Dim oServerInfo = New bt.psa.v4.DataObjectV611.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 ' Index is stored as text, for example "7".

@@ -129,7 +129,7 @@ Public Class CAuthSetting
                     ' Padding fills the indexes from ADcon_NextLine to 20. For example, Active
                     ' Directory with 3 domains gives NextLine 5, so blanks "5" to "20" follow the
                     ' 4 real entries, 20 in all. Nds or Ntlm gives blanks "2" to "20".
-                    If ADcon_NextLine < 20 Then
+                    If ADcon_NextLine <= 20 Then
 
 
                         For ADcon = ADcon_NextLine To 20

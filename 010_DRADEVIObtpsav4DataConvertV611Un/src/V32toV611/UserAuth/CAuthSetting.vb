@@ -151,10 +151,10 @@ Public Class CAuthSetting
                     End If
 
                     ' Pads with empty entries numbered from the next free slot through 20, and
-                    ' only while that slot is below 20. Example: ActiveDirectory with 3 domains
+                    ' only while that slot is 20 or below. Example: ActiveDirectory with 3 domains
                     ' fills slots 1 to 4, and this adds 5 to 20, 20 entries in all. Nds or Ntlm
                     ' get padding 2 to 20.
-                    If intServerInfoListIndex < 20 Then
+                    If intServerInfoListIndex <= 20 Then
 
                         For iCnt = intServerInfoListIndex To 20
                             objServerInfolist = New DataObjectV611.Device.UserAuth.Parameter.CAuthenticationServerInfo()

@@ -140,8 +140,8 @@ Namespace V34toV53.UserAuth
                         ' Pads with empty entries indexed iCntServer through 20 inclusive. Nds or
                         ' Ntlm leave iCntServer at 2, giving placeholders 2 to 20 and 20 entries
                         ' in all. Three AD domains give placeholders 5 to 20. Nothing is added
-                        ' once iCntServer reaches 20.
-                        If iCntServer < 20 Then
+                        ' once iCntServer reaches 21.
+                        If iCntServer <= 20 Then
                             For o = iCntServer To 20
                                 objAuthenticationServerInfo = New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 objAuthenticationServerInfo.Index = o.ToString()

@@ -144,7 +144,7 @@ Namespace V40toV53.UserAuth
                         ' three domains give iNo = 5, so blanks "5" to "20" are added, twenty
                         ' entries in all. A non-Server mode or an unmatched ServerType leaves iNo
                         ' = 1, which gives twenty blanks "1" to "20".
-                        If iNo < 20 Then
+                        If iNo <= 20 Then
                             For index = iNo To 20
                                 Dim authServer As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 authServer.Index = index.ToString

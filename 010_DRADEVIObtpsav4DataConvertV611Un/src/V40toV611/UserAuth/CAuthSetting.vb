@@ -187,7 +187,7 @@ Public Class CAuthSetting
 
                     ' Padding entries carry only an Index, written as a string, so slot numbers
                     ' stay contiguous up to 20.
-                    If iSeq < 20 Then
+                    If iSeq <= 20 Then
                         For i = iSeq To 20
                             objAuthenServerInfo = New DRADEVIO.bt.psa.v4.DataObjectV611.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             objAuthenServerInfo.Index = i.ToString()
