@@ -342,8 +342,8 @@ Namespace V34toV612.UserAuth
 
                         ' Placeholders run from startNumber through 20 inclusive. With no real
                         ' entries that is 20 blank entries, indexed "1" to "20". When startNumber
-                        ' is 20 or more, none are added.
-                        If startNumber < 20 Then
+                        ' is 21 or more, none are added.
+                        If startNumber <= 20 Then
 
                             For idx = startNumber To 20
 

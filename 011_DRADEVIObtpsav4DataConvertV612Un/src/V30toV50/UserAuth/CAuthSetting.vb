@@ -176,7 +176,7 @@ Namespace V30toV50.UserAuth
                         ' index. With Nds or Ntlm it is 2, so entries 2 to 20 are added. With
                         ' ActiveDirectory and 5 domains it is 7, giving 1 + 5 + 14 = 20 entries.
                         ' With 19 domains it is 21, so nothing is added.
-                        If intIndex < 20 Then
+                        If intIndex <= 20 Then
                             For intCount = intIndex To 20
                                 objAuthenticationServerInfo = New CAuthenticationServerInfo
                                 ' Index is stored as text, matching the string indexes "1" and

@@ -166,7 +166,7 @@ Namespace V30toV53.UserAuth
                         ' Fills the list up to Index 20 with blank entries numbered from intPoint.
                         ' Example: Nds gives intPoint 2 and blanks 2 to 20. An AuthType other than
                         ' "Server" leaves intPoint 1 and blanks 1 to 20.
-                        If intPoint < 20 Then
+                        If intPoint <= 20 Then
                             For k As Integer = intPoint To 20
                                 Dim objCAuthenticationServerInfo As New psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 objCAuthenticationServerInfo.Index = k.ToString()

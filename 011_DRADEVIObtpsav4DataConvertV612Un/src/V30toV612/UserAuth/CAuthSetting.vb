@@ -153,7 +153,7 @@ Public Class CAuthSetting
                     ' Fills the remaining slots up to index 20 with empty entries. Example: one
                     ' server (cntAuth 2) adds indexes 2 to 20, which is 19 blank entries and 20 in
                     ' all. With no server, indexes 1 to 20 are added.
-                    If cntAuth < 20 Then
+                    If cntAuth <= 20 Then
                         For i = cntAuth To 20
                             Dim _destlist As New v4.DataObjectV612.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             ' Blank entries carry only their index. Every other field keeps the

@@ -131,7 +131,7 @@ Namespace V31toV53.UserAuth
                     ' server authentication, intMax stays 1, so twenty blank entries numbered 1 to
                     ' 20 are added. With three Active Directory domains, intMax is 5, so blanks 5
                     ' to 20 follow the four filled entries, twenty in all.
-                    If intMax < 20 Then
+                    If intMax <= 20 Then
                         Dim objServerInfo As CAuthenticationServerInfo
                         For intLoop = intMax To 20
                             objServerInfo = New CAuthenticationServerInfo

@@ -155,7 +155,7 @@ Public Class CAuthSetting
                     End If
 
                     '---ActiveDirectoryDomainInfoList‚©‚çݒ‚ª”ñ‚ÉİÄŠî–{îİĞÓİNone‚ÉùÀİÄä„İ(20ŒÂ–¢–ÆÀİÄ‚Ìê‡)
-                    If (iIndex < 20) Then
+                    If (iIndex <= 20) Then
                         For i = iIndex To 20
                             ' Placeholders set only Index; every other field keeps its constructor
                             ' value.

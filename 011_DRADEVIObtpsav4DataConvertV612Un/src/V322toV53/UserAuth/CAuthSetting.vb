@@ -155,7 +155,7 @@ Namespace V322toV53.UserAuth
                         ' entries give 4 real entries and nCount 5, so padding adds indices 5 to
                         ' 20, giving 20 entries in all. With an auth type other than "Server", or
                         ' an unmatched server type, indices 1 to 20 are all empty.
-                        If nCount < 20 Then
+                        If nCount <= 20 Then
                             For index As Integer = nCount To 20
                                 ' Padding entries set only Index; every other field keeps its
                                 ' default.

@@ -143,8 +143,8 @@ Namespace V322toV612.UserAuth
                         ' The remaining slots up to 20 are filled with empty entries that carry
                         ' only an Index. With no server auth, iFirstSeq stays 1 and entries 1 to
                         ' 20 are added. With an AD primary and 3 domains, iFirstSeq is 5 and
-                        ' entries 5 to 20 are added. Padding is skipped once iFirstSeq reaches 20.
-                        If iFirstSeq < 20 Then
+                        ' entries 5 to 20 are added. Padding is skipped once iFirstSeq reaches 21.
+                        If iFirstSeq <= 20 Then
                             'あまり
                             For i = iFirstSeq To 20
                                 Dim car As DataObjectV612.Device.UserAuth.Parameter.CAuthenticationServerInfo

@@ -150,7 +150,7 @@ Namespace V32toV53.UserAuth
 
                         End If
                         '残りのium作成
-                        If intTmp2 < 20 Then
+                        If intTmp2 <= 20 Then
                             ' Pads with blank entries indexed intTmp2 to 20, setting only Index.
                             ' With Nds: intTmp2 = 2, which adds 19 entries for 20 in total. With 3
                             ' domains: 4 entries, then 5 to 20 adds 16.

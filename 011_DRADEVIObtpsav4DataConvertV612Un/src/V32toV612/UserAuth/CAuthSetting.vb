@@ -177,7 +177,7 @@ Namespace V32toV612.UserAuth
                         ' Pads with blank entries numbered from the counter through 20. Example: 3
                         ' domains bring the counter to 5, so blanks 5 to 20 are added, 20 entries
                         ' in all. With no source entries, blanks 1 to 20 are added.
-                        If intAuthenticationServerInfoListIndex < 20 Then
+                        If intAuthenticationServerInfoListIndex <= 20 Then
                             For i = intAuthenticationServerInfoListIndex To 20
 
                                 objAuthenticationServerInfo = New CAuthenticationServerInfo

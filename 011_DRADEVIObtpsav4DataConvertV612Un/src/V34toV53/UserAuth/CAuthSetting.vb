@@ -146,7 +146,7 @@ Namespace V34toV53.UserAuth
 
                         ' Pads with empty entries numbered from i up to 20. Each carries only its
                         ' Index, as a string.
-                        If i < 20 Then
+                        If i <= 20 Then
                             Dim entry As CAuthenticationServerInfo
                             For intIdx = i To 20
                                 entry = New CAuthenticationServerInfo

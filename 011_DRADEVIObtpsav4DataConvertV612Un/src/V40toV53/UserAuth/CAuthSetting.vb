@@ -167,8 +167,8 @@ Namespace V40toV53.UserAuth
 
 						' Pads the list with blank entries indexed nAddCount through 20 (for
 						' example 2..20 after one Nds entry, giving 20 entries). When nAddCount is
-						' already 20 or more, nothing is added.
-						If (nAddCount < 20) Then
+						' already 21 or more, nothing is added.
+						If (nAddCount <= 20) Then
 							For LoopCnt = nAddCount To 20
 								Dim authInfo As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 								' Padding entries carry only their index as a string, such as "2"

@@ -215,7 +215,7 @@ Public Class CAuthSetting
                     ' 20 in all. When the auth mode is not "Server", the count is 1 and all 20
                     ' entries are empty. Domain entries keep their source Index, which is not
                     ' matched against this count.
-                    If (intAuthenticationServerInfoListCount < 20) Then
+                    If (intAuthenticationServerInfoListCount <= 20) Then
                         For intIdx = intAuthenticationServerInfoListCount To 20
                             oAuthentication20 = New OUTV612.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             oAuthentication20.Index = intIdx.ToString
