@@ -144,7 +144,7 @@ Namespace V30toV53.UserAuth
                         ' The list is padded with blank entries numbered iIndex to 20. For
                         ' example, Ntlm leaves iIndex at 2 and adds 19 blanks, for 20 in all.
                         ' Active Directory with 3 domains leaves iIndex at 5 and adds 16 blanks.
-                        If iIndex < 20 Then
+                        If iIndex <= 20 Then
                             For iCount = iIndex To 20
                                 ' Each blank entry is a separate new object whose only set value
                                 ' is its Index, given as a string.

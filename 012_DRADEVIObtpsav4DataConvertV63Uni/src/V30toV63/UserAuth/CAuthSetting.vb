@@ -154,7 +154,7 @@ Namespace V30toV63.UserAuth
                         End If
 
                         '––”’•W
-                        If xAuthenticationSever < 20 Then
+                        If xAuthenticationSever <= 20 Then
                             ' Blank entries fill indices xAuthenticationSever through 20. For
                             ' example, ActiveDirectory with 3 domains gives entries 1 to 4 and
                             ' blanks 5 to 20, 20 in all. A non-Server auth type gives 20 blanks

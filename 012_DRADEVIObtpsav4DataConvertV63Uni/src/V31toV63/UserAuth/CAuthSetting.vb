@@ -174,7 +174,7 @@ Namespace V31toV63.UserAuth
 						' Nds gives lIndex 2, which adds 19 blanks for 20 entries in all.
 						' Non-"Server" authentication or an unknown server type leaves lIndex at
 						' 1, giving 20 blanks numbered "1" to "20".
-						If lIndex < 20 Then
+						If lIndex <= 20 Then
 							For iLp = lIndex To 20
 								' Blank entries get only Index, as a string.
 								lServerInfo = New CAuthenticationServerInfo

@@ -145,7 +145,7 @@ Public Class CAuthSetting
                     ' Pads the list with entries that carry only an Index. For example,
                     ' ActiveDirectory with 3 domains adds 4 entries and leaves indexServer at 5,
                     ' so padding adds indices 5 to 20. Nds or Ntlm pads indices 2 to 20.
-                    If indexServer < 20 Then
+                    If indexServer <= 20 Then
                         For index As Integer = indexServer To 20
                             Dim AuthenticationServerInfo As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             AuthenticationServerInfo.Index = index.ToString

@@ -145,7 +145,7 @@ Public Class CAuthSetting
 
                     ' Pads with blank slots up to Index 20. Example: Nds with iCntFrom = 2 adds
                     ' slots 2 to 20, 19 blanks, 20 entries in all; at 21 nothing is added.
-                    If iCntFrom < 20 Then
+                    If iCntFrom <= 20 Then
                         For iCnt = iCntFrom To 20
                             objAuthenticationServerInfo = New CAuthenticationServerInfo
                             ' Only Index is set; every other field of a blank slot keeps its

@@ -144,7 +144,7 @@ Namespace V32toV53.UserAuth
                         End If
 
                         '個々の認証情報にデフォルトサーバー情報が入ってない
-                        If (intCount < 20) Then
+                        If (intCount <= 20) Then
                             For intCounter = intCount To 20
                                 Dim Server As New bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 ' A placeholder carries only an Index. Every other property keeps

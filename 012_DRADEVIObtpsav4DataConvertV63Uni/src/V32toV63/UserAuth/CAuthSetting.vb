@@ -171,15 +171,15 @@ Namespace V32toV63.UserAuth
                             End Select
                         End If
                         ' åœÎ¾å¡æÒûäò
-                        If intCount < 20 Then
+                        If intCount <= 20 Then
                             ' intCountÇ19ÉÝüå
                             For intCnt = intCount To 20
                                 ' Placeholder slots carry only their Index and keep every other
                                 ' field at its default. Example: Nds sets intCount to 2, so
                                 ' indices 2 to 20 are added, 19 slots, for 20 in all.
                                 ' ActiveDirectory with 3 domains gives intCount 5, so slots 5 to
-                                ' 20 are added. Filler runs only while intCount is below 20, so at
-                                ' 20 or 21 none is added.
+                                ' 20 are added. Filler runs only while intCount is 20 or below, so at
+                                ' 21 none is added.
                                 Dim info As New DRADEVIO.bt.psa.v4.DataObjectV63.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 ' Filler indices count on the domain entries having taken slots 2
                                 ' to intCount-1. The domain entries keep their own source Index,

@@ -154,7 +154,7 @@ Namespace V34toV53.UserAuth
 						Dim objAuthenticationServerInfo As CAuthenticationServerInfo
 
 						'残りを仮データを作成
-						If intServerIndex < 20 Then
+						If intServerIndex <= 20 Then
 							' Placeholders carry only their slot number. Example: Nds fills slot
 							' 1, so slots 2 to 20 add 19 placeholders for 20 entries in all.
 							For i = intServerIndex To 20

@@ -147,7 +147,7 @@ Namespace V34toV63.UserAuth
                         ' numbered by position, not by the Index copied from the source. Example:
                         ' with 3 domains intMaxCount is 5, so indexes 5 to 20 are added, giving 20
                         ' entries in all. With nothing converted, indexes 1 to 20 are added.
-                        If intMaxCount < 20 Then
+                        If intMaxCount <= 20 Then
                             For intIndex = intMaxCount To 20
                                 aServerInfo = New CAuthenticationServerInfo()
                                 aServerInfo.Index = intIndex.ToString

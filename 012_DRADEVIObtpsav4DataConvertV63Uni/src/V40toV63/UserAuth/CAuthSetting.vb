@@ -170,7 +170,7 @@ Namespace V40toV63.UserAuth
                         End If
 
                         'ADD>> 2006.07.12
-                        If Number < 20 Then
+                        If Number <= 20 Then
                             ' Pads up to index 20 inclusive. Example: Nds or Ntlm leave Number at
                             ' 2, so indices 2 to 20 are added, 20 entries in all.
                             For i = Number To 20
