@@ -175,7 +175,7 @@ Public Class CAuthSetting
                     ' appended. For example, three AD domains give index 5, so 16 blanks follow
                     ' the four real entries, 20 in all. With a non-server AuthType, index stays 1
                     ' and all 20 are blanks.
-                    If index < 20 Then
+                    If index <= 20 Then
                         For i = index To 20
                             authInfo = New DataObjectV50.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                             authInfo.Index = i.ToString()

@@ -164,9 +164,9 @@ Namespace V30toV53.UserAuth
                         ' Pads the list with empty entries whose Index runs from listCount up to
                         ' 20. For example, three domains give listCount 5, so placeholders "5" to
                         ' "20" are added and the list totals 20. When AuthType is not "Server",
-                        ' placeholders "1" to "20" are added. Once listCount reaches 20, nothing
+                        ' placeholders "1" to "20" are added. Once listCount reaches 21, nothing
                         ' is padded.
-                        If (listCount < 20) Then
+                        If (listCount <= 20) Then
                             For j = listCount To 20
                                 oServerInfo = New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 oServerInfo.Index = j.ToString()

@@ -164,7 +164,7 @@ Namespace V30toV69.UserAuth
             ' Empty entries get Index values from intIndex through 20, stored as strings. With no
             ' primary server, intIndex 1 yields 20 entries, "1" to "20". For Nds or Ntlm, one
             ' entry is followed by "2" to "20".
-            If (intIndex < 20) Then
+            If (intIndex <= 20) Then
                 For intCount As Integer = intIndex To 20
                     ' Padding entries are fresh objects with only Index set. SetEditFlag is not
                     ' applied to them, so they keep their constructed EditFlag.

@@ -137,7 +137,7 @@ Namespace V31toV53.UserAuth
                     ' Pads with blank entries numbered from intItem through 20 inclusive. For
                     ' example, with 5 domains intItem is 7, so 14 blanks are added and the list
                     ' holds 1 + 5 + 14 = 20 entries.
-                    If intItem < 20 Then
+                    If intItem <= 20 Then
                         For i As Integer = intItem To 20
                             Dim index As New bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             index.Index = i.ToString()

@@ -153,7 +153,7 @@ Public Class CAuthSetting
                     End If
 
                     ' Placeholders are empty entries carrying only their slot number as text.
-                    If idx < 20 Then
+                    If idx <= 20 Then
                         For i = idx To 20
                             Dim info As New DRADEVIO.bt.psa.v4.DataObjectV69.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             info.Index = i.ToString

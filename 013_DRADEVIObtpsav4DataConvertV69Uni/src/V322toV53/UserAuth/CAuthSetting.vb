@@ -174,7 +174,7 @@ Namespace V322toV53.UserAuth
                         ' Adds padding entries that hold only an Index, from intServerIndex up to
                         ' 20. For Nds this gives the real entry "1" plus blanks "2" to "20". A
                         ' non-server AuthType gives blanks "1" to "20".
-                        If intServerIndex < TARGET_AUTHENTICATION_SERVER_COUNT + 1 Then
+                        If intServerIndex <= TARGET_AUTHENTICATION_SERVER_COUNT + 1 Then
                             For i As Integer = intServerIndex To TARGET_AUTHENTICATION_SERVER_COUNT + 1
                                 Dim authInfo As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 authInfo.Index = i.ToString

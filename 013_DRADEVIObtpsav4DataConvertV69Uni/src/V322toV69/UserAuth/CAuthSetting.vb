@@ -184,7 +184,7 @@ Namespace V322toV69.UserAuth
                         End If
 
                         '2012/07/03 Cnt1(1〜20)の範囲内の場合.
-                        If Cnt1 < 20 Then
+                        If Cnt1 <= 20 Then
                             For i = Cnt1 To 20
                                 Dim AuthenticationServerInfoList As DataObjectV69.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 AuthenticationServerInfoList = New DataObjectV69.Device.UserAuth.Parameter.CAuthenticationServerInfo

@@ -149,7 +149,7 @@ Namespace V32toV53.UserAuth
                         ' Blank entries take indices iCountAuth through 20 inclusive. For example,
                         ' Nds adds entry 1, iCountAuth is 2, and 19 blanks follow, 20 in all.
                         ' Active Directory with 3 domains adds 4 entries, then blanks 5 to 20.
-                        If iCountAuth < 20 Then
+                        If iCountAuth <= 20 Then
                             For iIndex As Integer = iCountAuth To 20
                                 Dim objAutheticationServerInfo As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                                 ' Index is stored as text.

@@ -138,8 +138,8 @@ Namespace V32toV69.UserAuth
                         ' Blank entries are numbered from inttotal to 20. For example, Active
                         ' Directory with 3 domains gives 4 real entries plus Index "5" to "20", 20
                         ' in total. With no server, Index runs "1" to "20". When inttotal is
-                        ' already 20 or more, nothing is added.
-                        If inttotal < 20 Then
+                        ' already 21 or more, nothing is added.
+                        If inttotal <= 20 Then
                             For i = inttotal To 20
                                 Dim tmp As New DataObjectV69.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 tmp.Index = i.ToString

@@ -147,7 +147,7 @@ Public Class CAuthSetting
                     ' example, Active Directory with 3 domains gives 1 + 3 entries and
                     ' intUserCount 5, so 16 placeholders (5 to 20) make 20 in all. An auth type
                     ' other than "Server" gives 20 placeholders numbered 1 to 20.
-                    If intUserCount < 20 Then
+                    If intUserCount <= 20 Then
                         For intIndex = intUserCount To 20
                             Dim objADInfo As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                             objADInfo.Index = intIndex.ToString()

@@ -133,9 +133,9 @@ Namespace V34toV69.UserAuth
 
                         ' Pads the list with empty entries numbered from nDomain through "20". For
                         ' example, ActiveDirectory with 3 domains leaves nDomain at 5, so 16
-                        ' placeholders "5" to "20" follow the 4 real entries. When nDomain is 20
+                        ' placeholders "5" to "20" follow the 4 real entries. When nDomain is 21
                         ' or more, no padding is added.
-                        If nDomain < 20 Then
+                        If nDomain <= 20 Then
                             For nCnt = nDomain To 20
                                 oAuthenticationServerInfo = New DataObjectV69.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 oAuthenticationServerInfo.Index = nCnt.ToString()

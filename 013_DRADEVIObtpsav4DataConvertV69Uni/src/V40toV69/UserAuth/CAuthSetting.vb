@@ -157,7 +157,7 @@ Namespace V40toV69.UserAuth
                         End If
 
 
-                        If lap < 20 Then
+                        If lap <= 20 Then
                             For i = lap To 20
                                 Dim auth1 As New DRADEVIO.bt.psa.v4.DataObjectV69.Device.UserAuth.Parameter.CAuthenticationServerInfo()
 
