@@ -180,7 +180,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV716.UserAuth
                         dest.AuthMode.ServerSetting.AuthenticationServerInfoList.Add(ConvertList(source.AuthMode.ServerSetting));
                         idx = 2;
                         // Domain entries fill slots 2 through 20. With 25 domains, only the first
-                        // 19 are added, and idx reaches 20.
+                        // 19 are added, and idx reaches 21.
                         for (count = 0; count <= source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1; count++)
                         {
                             // Caps the list at 20 entries in all: 1 primary server plus 19
@@ -196,9 +196,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV716.UserAuth
                 }
             }
 
-            // When idx is already 20 this skips padding; otherwise, for example with idx 2, the
+            // When idx is already 21 this skips padding; otherwise, for example with idx 2, the
             // loop adds slots 2 through 20.
-            if (idx < 20)
+            if (idx <= 20)
             {
                 // The bound is inclusive, so with idx 4 the loop adds indexes 4 to 20. The list
                 // then ends with the entry numbered 20, but on the ActiveDirectory path the
