@@ -177,7 +177,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV50.UserAuth
             // server authentication nothing was added and intAuthStartNo is still 1, so Index 1 to
             // 20 are all created empty. With an ActiveDirectory default and 5 domains,
             // intAuthStartNo is 7, so empty entries 7 to 20 are added after the six real ones.
-            if (intAuthStartNo < 20)
+            if (intAuthStartNo <= 20)
             {
                 for (intCnt = intAuthStartNo; intCnt <= 20; intCnt++)
                 {

@@ -170,7 +170,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV77.UserAuth
             // The list is padded with blank entries indexed srtCnt to 20. For example, NTLM gives
             // slots 2 to 20, so 19 blanks plus 1 primary makes 20 entries. When srtCnt reaches 21,
             // nothing is added.
-            if (srtCnt < 20)
+            if (srtCnt <= 20)
             {
                 for (i = srtCnt; i <= 20; i++)
                 {

@@ -188,7 +188,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V31toV77.UserAuth
             }
 
             // 残りを空白で埋める
-            if (intAuthenticationServerInfoCount < 20)
+            if (intAuthenticationServerInfoCount <= 20)
             {
                 // Pads the list to twenty entries, each indexed by its position. With Active
                 // Directory and three domain entries the count is 5, so entries 5 to 20 are added

@@ -195,7 +195,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V322toV77.UserAuth
             // Pads the list up to index 20 so it normally holds twenty entries. With num = 1 (no
             // server entry added) this adds indices 1 to 20; with num = 2 (one server entry) it
             // adds 2 to 20, also twenty in total.
-            if (num < 20)
+            if (num <= 20)
             {
                 // 不足している部分に補充
                 for (int index = num; index <= 20; index++)

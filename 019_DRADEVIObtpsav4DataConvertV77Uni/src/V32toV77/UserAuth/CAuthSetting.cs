@@ -184,10 +184,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V32toV77.UserAuth
                         // inclusive. For example, after Ntlm intIndex is 2, so entries 2 through
                         // 20 (19 of them) are added, for 20 in all. After ActiveDirectory with 3
                         // domains, intIndex is 5, so entries 5 through 20 are added.
-                        if (intIndex < 20)
+                        if (intIndex <= 20)
                         {
-                            // When intIndex has reached 20, the guard skips padding completely, so
-                            // slot 20 itself is not added as a placeholder.
+                            // When intIndex has reached 21, the guard skips padding completely.
                             for (intLoopIndex = intIndex; intLoopIndex <= 20; intLoopIndex++)
                             {
                                 var tmpAuthSeverInfo = new DRADEVIO.bt.psa.v4.DataObjectV77.Device.UserAuth.Parameter.CAuthenticationServerInfo();

@@ -147,8 +147,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
             }
             // Pads the list with empty entries numbered indexServ through 20. For example, one
             // NTLM entry leaves indexServ at 2, which adds slots 2 to 20 for 20 entries in total.
-            // If indexServ reaches 20, no padding is added, so slot 20 is left without an entry.
-            if (indexServ < 20)
+            // If indexServ reaches 21, no padding is added.
+            if (indexServ <= 20)
             {
                 for (ndx = indexServ; ndx <= 20; ndx++)
                 {

@@ -170,7 +170,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V40toV77.UserAuth
             // index 20, so the list normally ends with 20 items. Example: a Server/Ntlm source
             // leaves p = 2, adding indexes 2..20, nineteen blanks, twenty in all. When authType is
             // not "Server", p stays 1 and all twenty are blanks.
-            if (p < 20)
+            if (p <= 20)
             {
                 for (i = p; i <= 20; i++)
                 {
