@@ -174,7 +174,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV50.UserAuth
 			// Fills the remaining slots up to index 20 with empty entries. For example, with
 			// Active Directory and 3 extra domains, intServerCnt is 5 and slots 5 to 20 are added,
 			// giving 20 in total. With no server, slots 1 to 20 are all blank.
-			if (intServerCnt < 20)
+			if (intServerCnt <= 20)
 			{
 				for (i = intServerCnt; i <= 20; i++)
 				{

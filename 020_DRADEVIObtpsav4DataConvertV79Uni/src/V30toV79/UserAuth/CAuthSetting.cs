@@ -136,7 +136,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV79.UserAuth
 			// Pads with empty entries numbered NoCnt through 20. Example: Ntlm sets NoCnt to 2,
 			// adding 19 blanks for 20 entries in all; a full 19-domain ActiveDirectory list leaves
 			// NoCnt at 21 and adds none.
-			if ((NoCnt < 20))
+			if ((NoCnt <= 20))
 			{
 				for (i = NoCnt; (i <= 20); i++)
 				{

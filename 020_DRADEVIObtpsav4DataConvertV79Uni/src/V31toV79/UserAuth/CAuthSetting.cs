@@ -159,8 +159,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V31toV79.UserAuth
                 }
             }
             // Blank entries carry only an Index, so the list always ends at slot 20. If count
-            // reached 20 (19 domains), no filler is added, and the list holds 20 entries.
-            if (count < 20)
+            // reached 21 (19 domains), no filler is added, and the list holds 20 entries.
+            if (count <= 20)
             {
                 for (i = count; i <= 20; i++)
                 {

@@ -146,8 +146,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.UserAuth
 			// Adds blank servers numbered from nextServerIndex through 20 inclusive. Example: NDS
 			// or NTLM leaves nextServerIndex at 2, so slots 2 to 20 are added, giving 20 entries
 			// in all. With no server authentication, slots 1 to 20 are added. Nothing is added
-			// once nextServerIndex reaches 20.
-			if (nextServerIndex < 20)
+			// once nextServerIndex reaches 21.
+			if (nextServerIndex <= 20)
 			{
 				int startIndex = nextServerIndex;
 				index = startIndex;

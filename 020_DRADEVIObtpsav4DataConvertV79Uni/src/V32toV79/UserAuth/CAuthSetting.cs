@@ -198,7 +198,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V32toV79.UserAuth
 				}
 			}
 			//20未満は20までつくる
-			if (intAdd < 20)
+			if (intAdd <= 20)
 			{
 				for (int i = intAdd; i <= 20; i++)
 				{

@@ -179,7 +179,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV79.UserAuth
                // Pads the list with blank entries indexed from ListIndex up to 20. For example,
                // Ntlm leaves ListIndex at 2, which adds entries "2" through "20" for 20 in total.
                // A non-Server auth type adds "1" through "20".
-               if (ListIndex < 20)
+               if (ListIndex <= 20)
                {
                    for (i = ListIndex; i <= 20; i++)
                    {

@@ -197,7 +197,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV79.UserAuth
             }
 
             // 余っている行分ダミーのために追加しておく
-            if (linecount < 20)
+            if (linecount <= 20)
             {
                 for (int i = linecount; i <= 20; ++i)
                 {
