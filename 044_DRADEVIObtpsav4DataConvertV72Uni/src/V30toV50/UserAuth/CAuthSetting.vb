@@ -176,8 +176,8 @@ Public Class CAuthSetting
                     ' example, with 3 AD domains, intVersion is 5, so indices 5 to 20 (16 entries)
                     ' are added, giving 1+3+16=20. A non-Server auth type, or an unmatched
                     ' ServerType, leaves intVersion at 1 and gives 20 blanks indexed 1 to 20. With
-                    ' 18 or more domains, intVersion reaches 20 or 21, so this block adds nothing.
-                    If intVersion < 20 Then
+                    ' 19 or more domains, intVersion reaches 21, so this block adds nothing.
+                    If intVersion <= 20 Then
                         For i = intVersion To 20
                             Dim serverInfo As New DestDevParm.CAuthenticationServerInfo
                             ' Padding entries carry only an index; every other field keeps the

@@ -148,7 +148,7 @@ Namespace V30toV53.UserAuth
                         ' Pads the list with empty entries whose Index runs from intCount to 20.
                         ' Example: Active Directory with 3 domains leaves intCount at 5, so slots
                         ' 5 to 20 are added, for 20 entries in all.
-                        If intCount < 20 Then
+                        If intCount <= 20 Then
                             For intAuthSettingCount As Integer = intCount To 20
                                 Dim objParamDestination As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                                 ' Padding entries carry only their Index. Every other field keeps

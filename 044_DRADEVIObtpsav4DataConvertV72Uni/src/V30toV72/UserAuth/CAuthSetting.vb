@@ -186,8 +186,8 @@ Namespace V30toV72.UserAuth
                         ' Pads with blank entries numbered from addListCount to 20. For example,
                         ' ActiveDirectory with 5 domains leaves addListCount at 7, so slots 7 to
                         ' 20 add 14 blanks for 20 entries in all. Padding runs only while
-                        ' addListCount is below 20.
-                        If addListCount < 20 Then
+                        ' addListCount is 20 or below.
+                        If addListCount <= 20 Then
                             For i = addListCount To 20
                                 ' Declared inside the loop so each slot is a separate object.
                                 Dim wkDomainInfo As New DataObjectV72.Device.UserAuth.Parameter.CAuthenticationServerInfo()

@@ -168,11 +168,11 @@ Namespace V31toV53.UserAuth
                             End Select
                         End If
 
-                        ' Padding runs only while count is below 20 and fills indices count
+                        ' Padding runs only while count is 20 or below and fills indices count
                         ' through 20. With Nds or Ntlm, count is 2, so indices 2 to 20 are added
                         ' as blank entries for 20 in all. Without a "Server" auth type, count
                         ' stays 1 and all 20 slots are blank.
-                        If count < 20 Then
+                        If count <= 20 Then
                             For cnt = count To 20
                                 Dim subAServer As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 ' Index is stored as text, e.g. "7" for the seventh slot, to match

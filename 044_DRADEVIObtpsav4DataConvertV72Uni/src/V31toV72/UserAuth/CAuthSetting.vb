@@ -177,7 +177,7 @@ Namespace V31toV72.UserAuth
                                 End Select
                         End Select
                         '/* 2008/05/20 Sprint1 No.13 ↑↑↑ */
-                        If intEnableScanServerNo < 20 Then
+                        If intEnableScanServerNo <= 20 Then
                             '/* 2008/06/12 Sprint1 No.34 ↓↓↓ */
                             For idx = intEnableScanServerNo To 20
                                 ' Blank entries carry their slot number as Index. For example,

@@ -156,9 +156,9 @@ Namespace V322toV53.UserAuth
                         End If
                         ' Placeholders carry only an Index, running from intCounter to 20.
                         ' Example: 5 AD domains leave intCounter at 7, which adds indices 7 to 20,
-                        ' i.e. 14 entries, for 20 in total. With 18 or more domains intCounter
-                        ' reaches 20 or more and nothing is added.
-                        If intCounter < 20 Then
+                        ' i.e. 14 entries, for 20 in total. With 19 or more domains intCounter
+                        ' reaches 21 and nothing is added.
+                        If intCounter <= 20 Then
                             For intCount = intCounter To 20
                                 Dim obj20List As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 obj20List.Index = intCount.ToString

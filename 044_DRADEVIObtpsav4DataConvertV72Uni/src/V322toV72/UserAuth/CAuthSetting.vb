@@ -143,7 +143,7 @@ Namespace V322toV72.UserAuth
 						' Fills slots intDefaultIndex through 20 inclusive with empty entries
 						' whose Index is the slot number. Example: nothing added gives slots 1 to
 						' 20, and Nds or Ntlm gives 2 to 20.
-						If intDefaultIndex < 20 Then
+						If intDefaultIndex <= 20 Then
 							For i = intDefaultIndex To 20
 								Dim objServerData As V72.Device.UserAuth.Parameter.CAuthenticationServerInfo = New V72.Device.UserAuth.Parameter.CAuthenticationServerInfo
 								objServerData.Index = i.ToString

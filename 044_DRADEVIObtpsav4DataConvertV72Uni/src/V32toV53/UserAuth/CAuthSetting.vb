@@ -146,7 +146,7 @@ Namespace V32toV53.UserAuth
                                 End Select
                         End Select
 
-                        If intCount < 20 Then
+                        If intCount <= 20 Then
                             ' Adds blank entries with Index intCount through 20 inclusive. For
                             ' example, ActiveDirectory with 3 domains gives intCount 5, so 16
                             ' blanks (5 to 20) are added, for 20 entries in total.

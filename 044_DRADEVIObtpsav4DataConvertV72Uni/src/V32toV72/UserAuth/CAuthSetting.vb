@@ -150,7 +150,7 @@ Namespace V32toV72.UserAuth
                         End If
 
                         'なし時に初期化
-                        If iIndex < 20 Then
+                        If iIndex <= 20 Then
                             ' Pads with empty entries through slot 20 inclusive. For example, Ntlm
                             ' fills slot 1 and leaves iIndex at 2, so slots 2 to 20 add 19 blanks
                             ' for 20 in all. No server entry gives 20 blanks numbered 1 to 20.

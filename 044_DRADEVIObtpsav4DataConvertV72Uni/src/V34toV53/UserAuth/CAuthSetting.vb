@@ -123,9 +123,9 @@ Namespace V34toV53.UserAuth
                         End If
 
                         ' Placeholders run from intItemNumber to 20 inclusive; after Nds or Ntlm
-                        ' that is 2 to 20, 19 blank entries for 20 in all. With 18 or more AD
-                        ' domains intItemNumber reaches 20 or more and nothing is added.
-                        If (intItemNumber < 20) Then
+                        ' that is 2 to 20, 19 blank entries for 20 in all. With 19 or more AD
+                        ' domains intItemNumber reaches 21 and nothing is added.
+                        If (intItemNumber <= 20) Then
                             For index = intItemNumber To 20
                                 ' Placeholders carry only an Index; SetEditFlag is not applied, so
                                 ' their EditFlag stays at its default.

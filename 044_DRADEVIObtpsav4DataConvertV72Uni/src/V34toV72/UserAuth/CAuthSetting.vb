@@ -175,8 +175,8 @@ Public Class CAuthSetting
 
                     ' Example: Ntlm adds one entry, so padding adds indexes "2" to "20". Active
                     ' Directory with 3 domains adds 4 entries, then "5" to "20". With intListIndex
-                    ' at 20 or more, nothing is padded.
-                    If intListIndex < 20 Then
+                    ' at 21 or more, nothing is padded.
+                    If intListIndex <= 20 Then
 
                         For i = intListIndex To 20
 

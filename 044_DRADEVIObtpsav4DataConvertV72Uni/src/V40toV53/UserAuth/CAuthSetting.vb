@@ -129,7 +129,7 @@ Public Class CAuthSetting
                     ' Directory with 3 domains leaves the counter at 5, so Index 5 to 20 are
                     ' added: 16 entries, 20 in total. With a non-Server auth type or an unhandled
                     ' ServerType, the counter is still 1 and all 20 entries are placeholders.
-                    If iAuthenticationServerInfoLastIndex < 20 Then
+                    If iAuthenticationServerInfoLastIndex <= 20 Then
                         For i As Integer = iAuthenticationServerInfoLastIndex To 20
                             ' A placeholder carries only its Index. Every other field keeps the
                             ' default of a new CAuthenticationServerInfo.

@@ -153,7 +153,7 @@ Namespace V40toV72.UserAuth
                      '処理なし
                   End Select
 
-                  If authenticationServerIndex < 20 Then
+                  If authenticationServerIndex <= 20 Then
                      ' Each padding entry is a new object with only Index set, written as a
                      ' decimal string.
                      For index = authenticationServerIndex To 20
