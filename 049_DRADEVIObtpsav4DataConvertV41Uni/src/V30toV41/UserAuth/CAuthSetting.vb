@@ -128,11 +128,11 @@ Namespace V30toV41.UserAuth
                             End If
                         End If
 
-                        ' When at most 18 entries were added, empty entries indexed intCount..20
+                        ' When at most 19 entries were added, empty entries indexed intCount..20
                         ' fill the list to exactly 20. NTLM gives intCount 2, which adds indices
                         ' 2..20 (19 entries). A non-Server mode gives intCount 1, which adds 20
                         ' empty entries.
-                        If intCount < 20 Then
+                        If intCount <= 20 Then
                             For x = intCount To 20
                                 ServerInfo = New DataObjectV41.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 ' The slot number is stored as text, matching the "1" used for the

@@ -162,7 +162,7 @@ Namespace V31toV41.UserAuth
                         End If
 
                         ' 設定されていない分を追加する
-                        If Index < 20 Then
+                        If Index <= 20 Then
                             Dim objAuthInfo As v4DataObjectV41.Parameter.CAuthenticationServerInfo
                             ' Blank slots are numbered from Index through 20 inclusive. Example: 3
                             ' domains fill slots 1 to 4, Index is 5, and slots "5" to "20" are

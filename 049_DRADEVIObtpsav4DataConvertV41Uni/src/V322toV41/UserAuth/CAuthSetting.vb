@@ -141,7 +141,7 @@ Namespace V322toV41.UserAuth
 
                         ' Pads with empty entries up to index 20 inclusive. With 3 domains,
                         ' indexes 5 to 20 add 16 entries, for 1 + 3 + 16 = 20.
-                        If iNumberofServer < 20 Then
+                        If iNumberofServer <= 20 Then
                             For iCount As Integer = iNumberofServer To 20
                                 Dim objAuthenticationServerInfo As New Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 ' Index is the slot number as text, such as "7".

@@ -114,7 +114,7 @@ Namespace V32toV41.UserAuth
             ' Blank entries fill indexes ListCnt through 20 inclusive. For example, Active
             ' Directory with 3 domains gives ListCnt 5 and pads indexes 5 to 20, for 20 entries in
             ' all. A non-server mode pads indexes 1 to 20.
-            If ListCnt < 20 Then
+            If ListCnt <= 20 Then
               For intCount = ListCnt To 20
                 objAuthSVInfo = New DataObjectV41.Device.UserAuth.Parameter.CAuthenticationServerInfo
                 objAuthSVInfo.Index = intCount.ToString

@@ -124,7 +124,7 @@ Namespace V34toV41.UserAuth
                         ' Active Directory with 3 domains leaves iItem at 5 and adds slots 5 to
                         ' 20, which is 16 entries and 20 in all. Nds or Ntlm add slots 2 to 20,
                         ' and no server adds slots 1 to 20.
-                        If iItem < 20 Then
+                        If iItem <= 20 Then
                             For i = iItem To 20
 
                                 objAuthenticationServerInfoEN = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.UserAuth.Parameter.CAuthenticationServerInfo

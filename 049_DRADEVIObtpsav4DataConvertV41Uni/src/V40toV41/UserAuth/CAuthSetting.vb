@@ -110,11 +110,11 @@ Namespace V40toV41.UserAuth
 
                     End If
 
-                    ' Pads only while notExistFlg is below 20, adding empty entries numbered
+                    ' Pads only while notExistFlg is 20 or below, adding empty entries numbered
                     ' notExistFlg through 20. For example, Nds gives flag 2 and adds 19
                     ' placeholders, "2" to "20". ActiveDirectory with 3 domains gives flag 5 and
                     ' adds 16 placeholders, 20 entries in total.
-                    If notExistFlg < 20 Then
+                    If notExistFlg <= 20 Then
                         For i = notExistFlg To 20
                             objAuthenticationServerInfo = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             ' A placeholder's Index is its slot number as a string.
