@@ -336,7 +336,7 @@ Namespace V32toV53.UserAuth
                         End If
 
                         '残りの配列数を考慮し、マージ処理を行う
-                        If _intCount < 20 Then
+                        If _intCount <= 20 Then
                             Dim _objAuthenticationServerInfo As V53Par.CAuthenticationServerInfo
                             For _intIdx = _intCount To 20
                                 _objAuthenticationServerInfo = New V53Par.CAuthenticationServerInfo

@@ -161,9 +161,9 @@ Namespace V30toV50.UserAuth
 
                         ' Pads the list with empty entries indexed serverNo to 20. Example: the
                         ' primary server plus 3 domains gives serverNo 5, so indexes 5 to 20 add
-                        ' 16 placeholders, 20 entries in all. With 18 or more domains serverNo is
-                        ' 20 or 21 and no placeholder is added.
-                        If serverNo < intServerMax_V40 + 1 Then
+                        ' 16 placeholders, 20 entries in all. With 19 or more domains serverNo is
+                        ' 21 and no placeholder is added.
+                        If serverNo <= intServerMax_V40 + 1 Then
                             Dim server As CAuthenticationServerInfo
                             For i As Integer = serverNo To intServerMax_V40 + 1
                                 server = New CAuthenticationServerInfo

@@ -142,7 +142,7 @@ Namespace V30toV53.UserAuth
                                     intStep = 2
                             End Select
                         End If
-                        If intStep < 20 Then
+                        If intStep <= 20 Then
                             For intcount = intStep To 20
                                 ' Padding entries carry only an Index, as text.
                                 Dim obj As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo

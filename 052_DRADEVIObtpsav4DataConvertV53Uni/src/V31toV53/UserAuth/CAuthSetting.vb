@@ -155,7 +155,7 @@ Namespace V31toV53.UserAuth
                         ' The padding assumes indexes 1 to intIndex-1 are already used. Example:
                         ' three domains give intIndex 5, and blanks 5 to 20 are added, 16 entries,
                         ' for 20 in total.
-                        If intIndex < 20 Then
+                        If intIndex <= 20 Then
                             Dim authServerInfo As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             ' The range is inclusive of 20. Each blank entry carries its index as
                             ' a string and otherwise keeps constructor defaults.

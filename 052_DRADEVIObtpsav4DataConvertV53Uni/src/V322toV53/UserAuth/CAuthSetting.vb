@@ -156,9 +156,9 @@ Namespace V322toV53.UserAuth
                         End If
 
                         ' 上位で情報が足りない場合
-                        If intNum < 20 Then
+                        If intNum <= 20 Then
                             ' Padding adds blank rows numbered intNum to 20, and runs only while
-                            ' intNum is below 20. Example: with 5 domains, rows 7 to 20 are added,
+                            ' intNum is 20 or below. Example: with 5 domains, rows 7 to 20 are added,
                             ' giving 1 + 5 + 14 = 20 rows.
                             For intCnt As Integer = intNum To 20
                                 Dim authServerInfo As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo = _

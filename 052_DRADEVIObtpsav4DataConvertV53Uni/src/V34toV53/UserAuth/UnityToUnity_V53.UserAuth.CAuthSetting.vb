@@ -145,8 +145,8 @@ Namespace V34toV53.UserAuth
 
                     ' The loop bound is inclusive. Example: Nds leaves intAccount at 2, so blank
                     ' entries with indexes 2 to 20 are added, 20 entries in all. With intAccount
-                    ' at 20 or more, nothing is added.
-                    If intAccount < 20 Then
+                    ' at 21 or more, nothing is added.
+                    If intAccount <= 20 Then
                         For i As Integer = intAccount To 20
                             Dim CServerInfo As CAuthenticationServerInfo
                             CServerInfo = New CAuthenticationServerInfo

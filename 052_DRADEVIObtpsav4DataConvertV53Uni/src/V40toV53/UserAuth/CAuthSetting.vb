@@ -153,7 +153,7 @@ Namespace V40toV53.UserAuth
                         ' Index set. Example: Nds gives endIndex 2, so slots 2 to 20 add 19 blanks
                         ' for 20 entries in all; Active Directory with 3 domains gives endIndex 5
                         ' and 16 blanks.
-                        If endIndex < 20 Then
+                        If endIndex <= 20 Then
                             For intIndex = endIndex To 20
                                 authenticationServerInfo = New V4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 authenticationServerInfo.Index = intIndex.ToString()
