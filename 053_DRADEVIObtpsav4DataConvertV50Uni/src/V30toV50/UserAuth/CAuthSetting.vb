@@ -138,7 +138,7 @@ Namespace V30toV50.UserAuth
                         ' gives cnt = 2, so entries 2..20 are added, 20 in total. ActiveDirectory
                         ' with 3 domains gives cnt = 5, so 16 blanks follow 4 real entries. When
                         ' authType is not "Server", cnt stays 1 and all 20 entries are blank.
-                        If cnt < 20 Then
+                        If cnt <= 20 Then
                             For i = cnt To 20
                                 Dim obj As New dstV50.Parameter.CAuthenticationServerInfo
                                 With obj

@@ -154,7 +154,7 @@ Namespace V31toV50.UserAuth
 
                         ' With 19 or more domains, firstServerIndex reaches 21 and no padding is
                         ' added.
-                        If firstServerIndex < 20 Then
+                        If firstServerIndex <= 20 Then
                             For idx = firstServerIndex To 20
                                 Dim adcdiempty As New DataObjectV50.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                                 ' Padding rows take their Index from the slot number. Domain rows

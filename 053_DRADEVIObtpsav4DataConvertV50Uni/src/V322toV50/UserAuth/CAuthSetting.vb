@@ -158,7 +158,7 @@ Namespace V322toV50.UserAuth
                         ' Pads the list with empty entries numbered from k through 20. With 3 AD
                         ' domains, entries 1 to 4 hold servers and placeholders 5 to 20 follow.
                         ' With no server entries, placeholders 1 to 20 fill the list.
-                        If k < 20 Then
+                        If k <= 20 Then
 
                             For i = k To 20
                                 Dim oServerInfo As New CAuthenticationServerInfo

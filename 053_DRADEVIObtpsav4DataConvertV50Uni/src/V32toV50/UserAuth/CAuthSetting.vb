@@ -128,7 +128,7 @@ Namespace V32toV50.UserAuth
                             End Select
                         End If
                         ' Once 19 domains are taken, iIndex reaches 21 and no padding is added.
-                        If iIndex < 20 Then
+                        If iIndex <= 20 Then
                             For i = iIndex To 20
                                 oServerInfo = New v4V50.Parameter.CAuthenticationServerInfo
                                 ' Padding entries carry only an Index; every other field keeps its

@@ -138,9 +138,9 @@ Namespace V34toV50.UserAuth
       End If
 
       ' The list is padded with empty entries numbered startIndex to 20. For Nds, startIndex is 2,
-      ' so entries "2" to "20" are added, 20 entries in all. When startIndex is already 20 or
+      ' so entries "2" to "20" are added, 20 entries in all. When startIndex is already 21 or
       ' more, nothing is added.
-      If startIndex < 20 Then
+      If startIndex <= 20 Then
        For l_CountIndex = startIndex To 20
         tmp_CAuthenticationServerInfo = New DataObjectV50.Device.UserAuth.Parameter.CAuthenticationServerInfo
         tmp_CAuthenticationServerInfo.Index = l_CountIndex.ToString

@@ -137,7 +137,7 @@ Namespace V40toV50.UserAuth
                     End If
 
                     '１９（一覧リスト１９）に登録　（　超えた分を切り捨て　）
-                    If index_i < 20 Then
+                    If index_i <= 20 Then
                         ' Padding items carry only an Index string; every other field keeps the
                         ' CAuthenticationServerInfo defaults.
                         For i = index_i To 20
