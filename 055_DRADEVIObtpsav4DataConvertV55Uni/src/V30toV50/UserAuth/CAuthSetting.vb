@@ -135,7 +135,7 @@ Namespace V30toV50.UserAuth
                         End Select
                         '2-3.足りてないサーバーを追加する
                         '（原本：SRV03, SRV02, SRV01 ... ）→(複写：SRV20,...SRV03, SRV02, SRV01 ．．．)
-                        If intIdx < 20 Then
+                        If intIdx <= 20 Then
                             For I = intIdx To 20
                                 Dim server As New DataObjectV50.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                                 server.Index = I.ToString()

@@ -155,7 +155,7 @@ Namespace V30toV53.UserAuth
                         ' example, Nds or Ntlm gives 1 real entry plus 19 blanks (2 to 20), and a
                         ' non-server type gives 20 blanks (1 to 20). Active Directory with 3
                         ' domains gives serverSeq 5 and blanks 5 to 20.
-                        If serverSeq < 20 Then
+                        If serverSeq <= 20 Then
                             Dim sv As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             ' AuthenticationServerInfo
                             For indexR = serverSeq To 20

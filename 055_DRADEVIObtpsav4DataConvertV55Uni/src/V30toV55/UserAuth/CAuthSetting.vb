@@ -179,7 +179,7 @@ Namespace V30toV55.UserAuth
                             End Select
                         End If
 
-                        If nIndex < 20 Then
+                        If nIndex <= 20 Then
                             For nLoop = nIndex To 20
                                 ' Dim with New inside the loop creates a separate object on every
                                 ' pass. Each filler carries only its Index, as text.

@@ -136,8 +136,8 @@ Namespace V31toV53.UserAuth
                         ' This pads the list with empty entries numbered intWk through 20
                         ' inclusive. Example: ActiveDirectory with 3 domains leaves intWk at 5,
                         ' which adds indexes 5 to 20 for a total of 20 entries. No padding is
-                        ' added once intWk reaches 20.
-                        If intWk < 20 Then
+                        ' added once intWk reaches 21.
+                        If intWk <= 20 Then
                             For intIndex = intWk To 20
                                 Dim wkAuthenticationServerInfoList As New v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                                 wkAuthenticationServerInfoList.Index = intIndex.ToString()

@@ -228,7 +228,7 @@ Namespace V31toV55.UserAuth
                         End If
 
                         ' 空きデータをすべて追加
-                        If iEntryCount < iUser Then
+                        If iEntryCount <= iUser Then
                             ' The upper bound is inclusive, so padding runs through index 20
                             ' (iUser). Blanks carry only Index and the class defaults.
                             For iCount1 As Integer = iEntryCount To iUser

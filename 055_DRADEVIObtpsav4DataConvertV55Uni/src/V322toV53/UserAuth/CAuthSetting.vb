@@ -165,7 +165,7 @@ Namespace V322toV53.UserAuth
                         ' Add "Public User" and "None".
 
                         'V3)Server authentication > Auth 設定 > 追加 > Public User / None
-                        If (intCount < 20) Then
+                        If (intCount <= 20) Then
                             ' The upper bound 20 is inclusive, so fillers run from intCount to 20.
                             ' For Nds or Ntlm that is 2 to 20, which is 19 fillers, for 20 entries
                             ' in total. Each filler sets only Index.

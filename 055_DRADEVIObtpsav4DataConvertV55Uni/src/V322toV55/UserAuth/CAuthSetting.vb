@@ -153,7 +153,7 @@ Namespace V322toV55.UserAuth
                         End If
 
                         'Server情報のリストが20件未満の場合（ここで更に予備のエントリーをサーバー設定に追記）
-                        If iServerCount < 20 Then
+                        If iServerCount <= 20 Then
                             ' Padding entries carry Index values from iServerCount through 20. For
                             ' example, Nds gives one entry plus indexes 2 to 20, 20 in all. Active
                             ' Directory with 3 domains reaches iServerCount 5 and pads 5 to 20.

@@ -151,7 +151,7 @@ Namespace V32toV53.UserAuth
                         End If
 
                         ' V5データに不足分があれば追加する（Nodeの順序制御に不備がないように）
-                        If intCntServer < 20 Then
+                        If intCntServer <= 20 Then
                             ' Fills the remaining positions up to index 20 with entries that set
                             ' only Index. Example: with Nds the list holds index "1" plus
                             ' placeholders "2" to "20", 20 entries in all. With no server

@@ -143,7 +143,7 @@ Namespace V32toV55.UserAuth
                         Dim AuthenticationServerInfo As DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.Parameter.CAuthenticationServerInfo
                         ' The loop runs up to 20 inclusive. Example: for Nds, intListCount is 2,
                         ' so 19 blank entries with Index "2" to "20" follow the single real entry.
-                        If intListCount < 20 Then
+                        If intListCount <= 20 Then
                             For i As Integer = intListCount To 20
                                 AuthenticationServerInfo = New DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                                 ' Index is stored as a string, matching the "1" used for real

@@ -160,7 +160,7 @@ Namespace V34toV53.UserAuth
                         End If
 
                         ''残りをAddして0詰め
-                        If authtypeIndex < 20 Then
+                        If authtypeIndex <= 20 Then
                             For i As Integer = authtypeIndex To 20
                                 ans = New CAuthenticationServerInfo
                                 ' Padding entries carry only their Index; every other field keeps

@@ -161,7 +161,7 @@ Namespace V34toV55.UserAuth
 							End Select
 						End If
 						'不足分を追加
-						If intRow < 20 Then
+						If intRow <= 20 Then
 							For i = intRow To 20
 								Dim objAuthenticationServerInfo As New DataObjectV55.Device.UserAuth.Parameter.CAuthenticationServerInfo()
 								' V34を追加したのでそれ以降が空のデータを追加(20件満たないと起動できないため)

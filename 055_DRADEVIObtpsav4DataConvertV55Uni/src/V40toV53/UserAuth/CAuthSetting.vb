@@ -127,7 +127,7 @@ Public Class CAuthSetting
                     ' Pads the server list with blank slots numbered i to 20. With three Active
                     ' Directory domains, i ends at 5, so slots 5 to 20 (sixteen entries) are
                     ' added. When no server entry was added, i is 1 and slots 1 to 20 are added.
-                    If i < 20 Then
+                    If i <= 20 Then
                         For index As Integer = i To 20
                             Dim info As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             info.Index = index.ToString

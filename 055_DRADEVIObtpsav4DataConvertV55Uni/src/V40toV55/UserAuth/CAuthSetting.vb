@@ -139,7 +139,7 @@ Namespace V40toV55.UserAuth
                         ' Pads with empty entries numbered from iIndex through 20 inclusive. For
                         ' example, Active Directory with 3 domains leaves iIndex at 5, so 16 slots
                         ' numbered 5 to 20 are added, giving 20 entries in all.
-                        If iIndex < 20 Then
+                        If iIndex <= 20 Then
                             For iCnt = iIndex To 20
                                 Dim objAuthenticationServerInfo As New DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 objAuthenticationServerInfo.Index = iCnt.ToString
