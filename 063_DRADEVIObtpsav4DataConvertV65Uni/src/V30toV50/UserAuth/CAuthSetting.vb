@@ -140,8 +140,8 @@ Namespace V30toV50.UserAuth
                         End If
 
                         ' The loop includes 20 itself, so iMax 1 adds 20 empty entries indexed "1"
-                        ' to "20"; when iMax is 20 or more nothing is added.
-                        If iMax < 20 Then
+                        ' to "20"; when iMax is 21 or more nothing is added.
+                        If iMax <= 20 Then
                             For iLoop As Integer = iMax To 20
                                 Dim AuthInfo As New DataObjectV50.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 ' Empty slots only get an Index; every other field keeps the

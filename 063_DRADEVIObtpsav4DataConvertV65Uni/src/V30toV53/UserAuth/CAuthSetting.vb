@@ -157,7 +157,7 @@ Namespace V30toV53.UserAuth
                         End If
 
                         'デフォルト設定1つ + 世代管理設定19つ の要素となるように不足数を追加
-                        If objAuthListCount < 20 Then
+                        If objAuthListCount <= 20 Then
                             For nCounter = objAuthListCount To 20
                                 ' Padding entries carry only an Index. Every other field keeps its
                                 ' default.

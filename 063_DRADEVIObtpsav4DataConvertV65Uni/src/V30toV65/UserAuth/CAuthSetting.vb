@@ -215,7 +215,7 @@ Namespace V30toV65.UserAuth
                         ' それ以外ならActive Directoryの数満たす
 
                         ' 数が足りない分をLOOP
-                        If iSrvCnt < 20 Then
+                        If iSrvCnt <= 20 Then
                             ' Pads the list up to index 20 inclusive, so it normally ends with 20
                             ' entries. With no default server, iSrvCnt stays 1 and dummies "1" to
                             ' "20" are added. With Nds or Ntlm, dummies "2" to "20" are added.

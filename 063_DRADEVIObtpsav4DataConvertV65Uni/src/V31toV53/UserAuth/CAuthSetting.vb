@@ -121,7 +121,7 @@ Public Class CAuthSetting
                     ' ActiveDirectory with 3 domains gives the slot "1" entry plus 3 domain
                     ' entries, then intI = 5, so blank entries with Index 5 to 20 are appended, 20
                     ' entries in total.
-                    If intI < 20 Then
+                    If intI <= 20 Then
                         For i = intI To 20
                             ' Blank entries do not pass through SetEditFlag and keep whatever
                             ' EditFlag the constructor gives them.

@@ -134,7 +134,7 @@ Namespace V31toV65.UserAuth
 
                         ' Padding entries get only an Index. They are not passed through
                         ' SetEditFlag, so they keep a new object's default EditFlag.
-                        If intCount < 20 Then
+                        If intCount <= 20 Then
                             Dim objNewCAuthenticationServerInfo As DataObjectV65.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             For i As Integer = intCount To 20
                                 objNewCAuthenticationServerInfo = New DataObjectV65.Device.UserAuth.Parameter.CAuthenticationServerInfo

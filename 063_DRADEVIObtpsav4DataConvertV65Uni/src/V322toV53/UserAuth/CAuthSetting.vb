@@ -159,7 +159,7 @@ Namespace V322toV53.UserAuth
           End If
           ' Pads the list up to slot 20 with empty entries. For example, Nds leaves mCount at 2,
           ' so slots "2" to "20" are added: 19 entries, giving 20 in total.
-          If mCount < 20 Then
+          If mCount <= 20 Then
             For nCount = mCount To 20
               Dim objInfo As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
               ' The slot number is stored as text.

@@ -188,7 +188,7 @@ Namespace V322toV65.UserAuth
                         End If
 
                         ''足りない分のサーバー情報を設定する
-                        If intCountActiveDirectoryDomainInfoList < 20 Then
+                        If intCountActiveDirectoryDomainInfoList <= 20 Then
                             ' Pads the list with blank entries whose Index runs from the counter
                             ' up to 20 inclusive. Example: Active Directory with 3 domains sets
                             ' the counter to 5 and adds entries "5" to "20", giving 1 + 3 + 16 =

@@ -141,7 +141,7 @@ Namespace V32toV53.UserAuth
 						End If
 
 						' インデックス20に達するまで設定を追加
-						If intCountDomain < 20 Then
+						If intCountDomain <= 20 Then
 							For intLoop = intCountDomain To 20
 								Dim objInfo = New V4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 								objInfo.Index = intLoop.ToString

@@ -149,7 +149,7 @@ Namespace V32toV65.UserAuth
 
                         End If
 
-                        If icount < 20 Then
+                        If icount <= 20 Then
                             For iServerInfoNum = icount To 20
                                 Dim sServerInfo As New DataObjectV65.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 sServerInfo.Index = iServerInfoNum.ToString

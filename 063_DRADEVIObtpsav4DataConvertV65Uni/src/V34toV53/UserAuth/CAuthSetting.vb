@@ -162,7 +162,7 @@ Namespace V34toV53.UserAuth
                             End If
                         End If
                         '残りは空行で処理
-                        If j < 20 Then
+                        If j <= 20 Then
                             ' Rows j to 20 are added with only Index set. Example: ActiveDirectory
                             ' with 5 domains gives j = 7, so rows 7 to 20 (14 rows) follow, 20 in
                             ' all. Nds gives j = 2 and 19 blank rows. No server row gives rows 1

@@ -147,7 +147,7 @@ Namespace V34toV65.UserAuth
                         ' Example: Active Directory with 3 domains gives intServerCount 5, so
                         ' blanks 5 to 20 are added, 20 entries in all; with no server
                         ' authentication, blanks 1 to 20.
-                        If (intServerCount < 20) Then
+                        If (intServerCount <= 20) Then
 
 
                             For intIndex = intServerCount To 20

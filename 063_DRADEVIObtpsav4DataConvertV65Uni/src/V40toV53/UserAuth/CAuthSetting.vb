@@ -143,7 +143,7 @@ Public Class CAuthSetting
                     ' -------------------------------------------------------
 
                     ' 20件に満たない分は空のサーバ情報を生成して追加する
-                    If newCount < 20 Then
+                    If newCount <= 20 Then
                         ' The range includes both ends: newCount 2 adds blank entries with indexes
                         ' 2 to 20, which is 19 of them and 20 in all. Blank entries have only
                         ' Index set.

@@ -147,7 +147,7 @@ Public Class CAuthSetting
                         End Select
                     End If
 
-                    If index < 20 Then
+                    If index <= 20 Then
                         ' Blank padding slots carry only their slot number as Index text.
                         For i = index To 20
                             dat = New DataObjectV65.Device.UserAuth.Parameter.CAuthenticationServerInfo
