@@ -9,8 +9,8 @@ Namespace V30toV50.UserAuth
 
     ''' <summary>
     ''' Copies each group of settings from the older model onto the newer one. The authentication
-    ''' server list always ends up padded with blank entries. An Active Directory list with exactly
-    ''' 18 domains gets no padding.
+    ''' server list always ends up padded with blank entries. An Active Directory list with 19 or
+    ''' more domains gets no padding.
     ''' </summary>
     Public Class CAuthSetting
 
@@ -167,7 +167,7 @@ Namespace V30toV50.UserAuth
                         ' first free index. With no server mode it is 1, so 20 blanks get Index
                         ' "1" to "20". After an Nds or Ntlm entry it is 2, so 19 blanks get "2" to
                         ' "20", making 20 in all.
-                        If intFunction < 20 Then '20は認証サーバー最大数
+                        If intFunction <= 20 Then '20は認証サーバー最大数
                             ' Blank entries take their Index from the loop counter, not from any
                             ' source data.
                             For intLoopCnt = intFunction To 20

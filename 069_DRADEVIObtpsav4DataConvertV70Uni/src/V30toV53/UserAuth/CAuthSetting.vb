@@ -137,7 +137,7 @@ Namespace V30toV53.UserAuth
                         ' For example, Nds leaves the counter at 2, so entries 2 to 20 are added
                         ' and the list holds 20. When the auth type is not "Server", entries 1 to
                         ' 20 are all blank.
-                        If iServerSettingCnt < 20 Then
+                        If iServerSettingCnt <= 20 Then
                             For cnt As Integer = iServerSettingCnt To 20
                                 Dim objAuthenticationServerInfo As v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 objAuthenticationServerInfo = New v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo()

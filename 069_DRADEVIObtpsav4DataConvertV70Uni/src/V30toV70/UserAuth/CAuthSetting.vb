@@ -152,7 +152,7 @@ Namespace V30toV70.UserAuth
                             End Select
                         End If
                         ' With 19 domains added, iServerLoop is 21 and no placeholder is created.
-                        If (iServerLoop < 20) Then
+                        If (iServerLoop <= 20) Then
                             For iLoop = iServerLoop To 20
                                 ' A new object is created on each pass so every placeholder is a
                                 ' separate entry. Only Index is set.

@@ -125,7 +125,7 @@ Public Class CAuthSetting
                     ' This pads the list with empty entries numbered ftmp through 20. Nds or Ntlm
                     ' leave ftmp at 2, which adds slots 2 to 20 for 20 entries in all. A
                     ' non-server auth type leaves ftmp at 1 and adds 20 empty slots.
-                    If (ftmp < 20) Then
+                    If (ftmp <= 20) Then
                         For Index = ftmp To 20
                             Dim info As New v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             info.Index = Index.ToString

@@ -120,8 +120,8 @@ Public Class CAuthSetting
 
                     ' Pads with blank entries numbered index through 20, each carrying only its
                     ' Index as text. For example, index 5 adds slots 5 to 20, which is 16 entries,
-                    ' for 20 in total. Once index reaches 20, nothing is added.
-                    If index < 20 Then
+                    ' for 20 in total. Once index reaches 21, nothing is added.
+                    If index <= 20 Then
                         For count = index To 20
                             Dim AuthenticationServerInfo As New v4.DataObjectV70.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             AuthenticationServerInfo.Index = count.ToString

@@ -172,7 +172,7 @@ Namespace V322toV53.UserAuth
             End If
 
             ' 認証サーバー情報をデフォルトデータで初期化
-            If intEntryCount < FIXED_NUM_OF_ENTRY Then
+            If intEntryCount <= FIXED_NUM_OF_ENTRY Then
               ' The range is inclusive, so padding runs through Index 20. Each padding entry is a
               ' new CAuthenticationServerInfo with only Index set.
               For i = intEntryCount To FIXED_NUM_OF_ENTRY

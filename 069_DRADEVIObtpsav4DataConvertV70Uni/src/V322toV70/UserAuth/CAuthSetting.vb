@@ -153,7 +153,7 @@ Namespace V322toV70.UserAuth
                         ' index. Example: ActiveDirectory with 3 domains gives intNo 5, so 16
                         ' padding entries and 20 in total. Nds or Ntlm gives 1 entry plus 19
                         ' padding.
-                        If (intNo < 20) Then
+                        If (intNo <= 20) Then
                             For intCnt = intNo To 20
                                 Dim value As New DataObjectV70.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 value.Index = intCnt.ToString

@@ -171,9 +171,9 @@ Namespace V32toV53.UserAuth
 
 						' Pads the list with blank entries whose indexes run from EntryCount to
 						' 20. Example: Nds gives one entry and EntryCount 2, so blanks 2 to 20
-						' follow and the list has 20 entries. When EntryCount is 20 or more,
+						' follow and the list has 20 entries. When EntryCount is 21 or more,
 						' nothing is added.
-						If EntryCount < 20 Then
+						If EntryCount <= 20 Then
 							For i = EntryCount To 20
 								info = New btV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 								info.Index = i.ToString

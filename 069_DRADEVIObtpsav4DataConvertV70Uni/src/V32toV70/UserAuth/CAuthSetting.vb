@@ -168,9 +168,9 @@ Namespace V32toV70.UserAuth
                         ' 残りの認証サーバー情報を初期値で追加
                         Dim obServerInfo As SourceV70.Parameter.CAuthenticationServerInfo
                         ' Placeholders run from intRange to 20 inclusive and carry only their
-                        ' Index. Once intRange reaches 20, none are added. With Nds or Ntlm, 19
+                        ' Index. Once intRange reaches 21, none are added. With Nds or Ntlm, 19
                         ' placeholders (2 to 20) follow the single entry.
-                        If intRange < 20 Then
+                        If intRange <= 20 Then
                             For i = intRange To 20
                                 obServerInfo = New SourceV70.Parameter.CAuthenticationServerInfo()
                                 obServerInfo.Index = i.ToString()

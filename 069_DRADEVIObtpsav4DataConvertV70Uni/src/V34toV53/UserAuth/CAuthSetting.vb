@@ -139,7 +139,7 @@ Namespace V34toV53.UserAuth
                         ' through 20. With one server entry intIndex is 2, so slots 2 to 20 are
                         ' added: 19 blanks and 20 entries in all. With no server entry, slots 1 to
                         ' 20 are all blank.
-                        If intIndex < 20 Then
+                        If intIndex <= 20 Then
                             For intRefIndex = intIndex To 20
                                 Dim objAuthenticationServerInfo As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo = New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 objAuthenticationServerInfo.Index = intRefIndex.ToString

@@ -144,7 +144,7 @@ Namespace V34toV70.UserAuth
                         End If
 
                         '不足分を追加
-                        If Index < 20 Then
+                        If Index <= 20 Then
                             ' Placeholders run from Index through 20 inclusive. Example:
                             ' ActiveDirectory with 3 domains leaves Index at 5, so slots 5 to 20
                             ' (16 entries) are added for 20 in total. With no server entry, slots

@@ -165,9 +165,9 @@ Public Class CAuthSetting
                     End If
 
 
-                    ' When 19 domain entries were copied, addCount is already 20 and the list is
-                    ' full, so this guard stops one extra padding entry at index 20.
-                    If addCount < 20 Then
+                    ' When 19 domain entries were copied, addCount is 21 and the list is
+                    ' full, so this guard adds no padding.
+                    If addCount <= 20 Then
                         ' Padding always fills up to index 20 inclusive. For example,
                         ' ActiveDirectory with 3 domains leaves addCount at 5 and adds indices 5
                         ' to 20 (16 entries), for 20 entries in all. Nds or Ntlm adds indices 2 to

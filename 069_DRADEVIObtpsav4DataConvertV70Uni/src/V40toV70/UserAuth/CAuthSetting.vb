@@ -140,7 +140,7 @@ Public Class CAuthSetting
                     ' ActiveDirectory with 3 domains leaves index at 5, so blanks 5 to 20 follow
                     ' and the list holds 20 entries. Any other mode gives 20 blanks numbered 1 to
                     ' 20.
-                    If (index < 20) Then
+                    If (index <= 20) Then
                         For i = index To 20
                             Dim value As ED70.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             value = New ED70.Device.UserAuth.Parameter.CAuthenticationServerInfo()
