@@ -120,7 +120,7 @@ Public Class CAuthSetting
                     ' Pads the list with empty entries numbered from int to 20. Example: 3 AD
                     ' domains leave int = 5, so 16 entries (5 to 20) follow the 4 filled ones. Nds
                     ' or Ntlm leave int = 2 and add 19.
-                    If int < 20 Then
+                    If int <= 20 Then
                         For i = int To 20
                             objAuthenticationServerInfo = New V40.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                             objAuthenticationServerInfo.Index = i.ToString

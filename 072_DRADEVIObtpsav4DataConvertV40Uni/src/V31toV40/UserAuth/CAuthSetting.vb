@@ -132,7 +132,7 @@ Public Class CAuthSetting
                     ' example, ActiveDirectory with 5 domains leaves iFlg at 7, so entries 7 to 20
                     ' are added, 20 entries in all. With 19 domains iFlg ends at 21 and nothing is
                     ' added, and with no real entry, 1 to 20 are added.
-                    If iFlg < 20 Then
+                    If iFlg <= 20 Then
                         Dim objV40AuthenticationServerInfo As v4.DataObjectV40.Device.UserAuth.Parameter.CAuthenticationServerInfo
                         For iCnt = iFlg To 20
                             objV40AuthenticationServerInfo = New v4.DataObjectV40.Device.UserAuth.Parameter.CAuthenticationServerInfo

@@ -119,11 +119,11 @@ Namespace V32toV40.UserAuth
                         End If
 
                         '残りのリスト 20個に達していない場合に、データを書き込む
-                        If SetCount < 20 Then '20件リストがまだ作っていない時
+                        If SetCount <= 20 Then '20件リストがまだ作っていない時
                             ' Pads the list with blank entries numbered SetCount through 20. For
                             ' example, Nds gives SetCount 2, so 19 blanks indexed 2 to 20 follow
                             ' the primary entry, 20 in all. With no primary entry, 20 blanks
-                            ' indexed 1 to 20 are added. When SetCount is 20 or more, no padding
+                            ' indexed 1 to 20 are added. When SetCount is 21 or more, no padding
                             ' is added.
                             For i = SetCount To 20
                                 Dim objV40AuthenticationServerInfo As New DataObjectV40.Device.UserAuth.Parameter.CAuthenticationServerInfo
