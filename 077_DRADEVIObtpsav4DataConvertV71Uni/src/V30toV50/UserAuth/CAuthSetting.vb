@@ -141,7 +141,7 @@ Namespace V30toV50.UserAuth
 						' Index, starting at serverInfoNum. For example, ActiveDirectory with 3
 						' domains gives serverInfoNum 5, so indexes 5 to 20 are added. For any
 						' auth type other than "Server", indexes 1 to 20 are all empty entries.
-						If serverInfoNum < 20 Then
+						If serverInfoNum <= 20 Then
 							For i = serverInfoNum To 20
 								Dim addSeverInfo As New v4.DataObjectV50.Device.UserAuth.Parameter.CAuthenticationServerInfo
 

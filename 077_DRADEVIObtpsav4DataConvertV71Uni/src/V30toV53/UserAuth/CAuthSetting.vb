@@ -130,8 +130,8 @@ Namespace V30toV53.UserAuth
                         End Select
                         ' The list is padded with blank entries numbered intCntAuth to 20. For Nds
                         ' or Ntlm that adds Index 2 to 20, nineteen entries, giving 20 in all.
-                        ' Once intCntAuth reaches 20, no padding is added.
-                        If intCntAuth < 20 Then
+                        ' Once intCntAuth reaches 21, no padding is added.
+                        If intCntAuth <= 20 Then
                             For intCount = intCntAuth To 20
                                 Dim objServerInfo As CAuthenticationServerInfo = New CAuthenticationServerInfo()
                                 objServerInfo.Index = intCount.ToString()

@@ -127,7 +127,7 @@ Namespace V30toV71.UserAuth
                         ' Empty entries fill the numbering up to Index 20. For example, after an
                         ' Ntlm entry the index is 2, so 19 placeholders (2 to 20) are added,
                         ' giving 20 entries. When nothing was added, Index 1 to 20 are created.
-                        If authenticationServerInfoListIndex < 20 Then
+                        If authenticationServerInfoListIndex <= 20 Then
                             For i As Integer = authenticationServerInfoListIndex To 20
                                 Dim item As v4.DataObjectV71.Device.UserAuth.Parameter.CAuthenticationServerInfo = New v4.DataObjectV71.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                                 ' A placeholder sets only its Index. All other fields keep the

@@ -140,8 +140,8 @@ Public Class CAuthSetting
                     ' Pads the list with empty entries numbered from count through 20. When
                     ' AuthType is not "Server", count stays 1 and 20 blank entries are added. For
                     ' Nds or Ntlm there is one real entry plus blanks 2 to 20. Padding runs only
-                    ' while count is below 20.
-                    If count < 20 Then
+                    ' while count is 20 or below.
+                    If count <= 20 Then
                         For i = count To 20
                             Dim info As New v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             info.Index = i.ToString()

@@ -156,7 +156,7 @@ Namespace V31toV71.UserAuth
                         ' Adds empty entries indexed intListCnt through 20 inclusive. Example:
                         ' intListCnt = 5 adds indexes 5 to 20, which is 16 entries. These indexes
                         ' come from the counter, not from the Index values copied from the source.
-                        If intListCnt < 20 Then
+                        If intListCnt <= 20 Then
                             For i = intListCnt To 20
                                 Dim AuthServInfo As New DataObjectV71.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 AuthServInfo.Index = i.ToString

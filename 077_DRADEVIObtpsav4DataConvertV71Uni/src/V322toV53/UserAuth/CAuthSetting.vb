@@ -147,7 +147,7 @@ Namespace V322toV53.UserAuth
             ' Pads with empty entries up to Index 20 so that the slot count stays at 20. For
             ' example, 1 real entry plus 2 to 20 gives 20, and 4 real entries plus 5 to 20 also
             ' gives 20.
-            If j < 20 Then
+            If j <= 20 Then
               Dim info As CAuthenticationServerInfo
               ' The upper bound is inclusive, so blank slots go up to and including "20".
               For i = j To 20

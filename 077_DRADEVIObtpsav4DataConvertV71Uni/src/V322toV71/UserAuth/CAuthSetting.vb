@@ -150,9 +150,9 @@ Namespace V322toV71.UserAuth
                             End Select
                         End If
                         Dim objAuthenticationServerInfo As OUserAuth.Parameter.CAuthenticationServerInfo
-                        ' Blank entries carry only their Index, as text. Once intCnt reaches 20,
+                        ' Blank entries carry only their Index, as text. Once intCnt reaches 21,
                         ' no padding is added.
-                        If intCnt < 20 Then
+                        If intCnt <= 20 Then
                             For intCount = intCnt To 20
                                 objAuthenticationServerInfo = New OUserAuth.Parameter.CAuthenticationServerInfo()
                                 objAuthenticationServerInfo.Index = intCount.ToString

@@ -127,7 +127,7 @@ Namespace V32toV53.UserAuth
                         ' ActiveDirectory with 3 domains leaves the counter at 5, so entries 5 to
                         ' 20 (16) are added, giving 20 in total. With no server, entries 1 to 20
                         ' are added.
-                        If objIpackCounter < 20 Then
+                        If objIpackCounter <= 20 Then
                             For objUACounter = objIpackCounter To 20 Step 1
                                 objAuthenticationServerInfo = New CAuthenticationServerInfo
                                 ' Padded entries are numbered by position, while domain entries

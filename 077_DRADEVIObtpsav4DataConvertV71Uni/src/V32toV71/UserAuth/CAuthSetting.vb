@@ -155,8 +155,8 @@ Namespace V32toV71.UserAuth
                         ' For Nds or Ntlm intNext is 2, so placeholders 2 through 20 follow the
                         ' single entry. If AuthType is not Server, or the server type matches no
                         ' case, intNext stays 1 and only placeholders 1 through 20 are added. At
-                        ' 20 or more nothing is padded.
-                        If intNext < 20 Then
+                        ' 21 or more nothing is padded.
+                        If intNext <= 20 Then
                             For intCount = intNext To 20
                                 ' A placeholder carries only its Index, stored as text. All other
                                 ' fields keep the values of a new object.

@@ -151,7 +151,7 @@ Public Class CAuthSetting
                     ' Fills the list with blank entries that carry only an Index, up to "20". For
                     ' example, Nds gives entry 1 plus blanks "2" to "20". Three AD domains give 4
                     ' entries plus blanks "5" to "20", 20 in all.
-                    If nCount < 20 Then
+                    If nCount <= 20 Then
                         For nCounter = nCount To 20
                             setVolumeInfo = New V53Param.CAuthenticationServerInfo
                             setVolumeInfo.Index = nCounter.ToString

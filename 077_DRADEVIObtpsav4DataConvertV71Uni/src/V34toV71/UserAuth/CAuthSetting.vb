@@ -141,7 +141,7 @@ Namespace V34toV71.UserAuth
                                 '<AuthenticationServerInfoList>
                         End Select
                         'ダミー解除
-                        If intCount < 20 Then
+                        If intCount <= 20 Then
                             Dim Server As WELTAREL.DataObjectV71.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             ' Pads slots intCount through 20 inclusive. For example,
                             ' ActiveDirectory with 3 extra domains gives 4 entries and intCount 5,

@@ -141,7 +141,7 @@ Public Class CAuthSetting
                     ' to 20. For example, after Nds intCount is 2, so entries 2 to 20 are added:
                     ' 19 blanks plus the server entry makes 20. When there are no server entries,
                     ' intCount is still 1 and the list holds blanks 1 to 20.
-                    If intCount < 20 Then
+                    If intCount <= 20 Then
                         For intListCount = intCount To 20
                             Dim temp As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                             'ServerListの内容をクリア

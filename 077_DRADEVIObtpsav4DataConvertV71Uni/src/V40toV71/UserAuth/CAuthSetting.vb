@@ -160,7 +160,7 @@ Namespace V40toV71.UserAuth
 
                         'Add Space Data
                         '/////////////////////////////////////////////////////////////////////////
-                        If intAuthServerInfoIndex < 20 Then
+                        If intAuthServerInfoIndex <= 20 Then
                             For myIndex = intAuthServerInfoIndex To 20
                                 Dim datItem As New DataObjectV71.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
