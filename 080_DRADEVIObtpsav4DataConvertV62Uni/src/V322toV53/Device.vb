@@ -279,7 +279,7 @@ Namespace V322toV53.UserAuth
                         ' an empty entry whose Index is its position as text. With no server
                         ' login, slots "1" to "20" are all empty. An Active Directory login with 3
                         ' domains gives 1 + 3 entries, iStart = 5, and 16 empty entries.
-                        If iStart < 20 Then
+                        If iStart <= 20 Then
                             For i As Integer = iStart To 20
                                 objServerInfo = New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 objServerInfo.Index = i.ToString

@@ -152,7 +152,7 @@ Namespace V30toV50.UserAuth
                         ' domains gives 1 local entry and 3 domain entries, so intCount is 5, and
                         ' indices 5 to 20 add 16 placeholders, for 20 in all. When AuthType is not
                         ' "Server", intCount stays 1 and all 20 entries are placeholders.
-                        If intCount < 20 Then
+                        If intCount <= 20 Then
                             For intIndex = intCount To 20
                                 authenticationServerInfo = New DataObjectV50.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 authenticationServerInfo.Index = intIndex.ToString()

@@ -168,7 +168,7 @@ Namespace V30toV53.UserAuth
                         End If
 
                         '空項目を設定
-                        If intCount < 20 Then
+                        If intCount <= 20 Then
                             ' Example: Active Directory with 3 domains gives intCount 5. Indices 5
                             ' to 20 are then added as empty entries, 20 entries in all. Padding
                             ' entries set only Index, and everything else keeps its constructor

@@ -170,7 +170,7 @@ Public Class CAuthSetting
                     End If
 
                     ' 空きserver設定
-                    If lngStartIndex < 20 Then
+                    If lngStartIndex <= 20 Then
                         ' 空きレコード設定。target.Count = 20
                         For iloop = lngStartIndex To 20
                             ' Blank slots carry only their Index, written as a string, such as

@@ -146,7 +146,7 @@ Public Class CAuthSetting
                         End Select
                     End If
 
-                    If iIdx < 20 Then
+                    If iIdx <= 20 Then
                         ' Adds 21 - iIdx blank entries. For example, with iIdx 2 it adds indices 2
                         ' to 20, which gives 20 entries together with the server entry at index 1.
                         For i = iIdx To 20

@@ -293,7 +293,7 @@ Namespace V31toV62.UserAuth
 
                         'In.1-20で未入力
                         '残りを作成してからAdd
-                        If intSetCount < 20 Then
+                        If intSetCount <= 20 Then
                             ' The bound is inclusive, so blanks fill Index intSetCount through 20.
                             ' Example: Nds or Ntlm leave intSetCount at 2, giving the admin entry
                             ' plus 19 blanks numbered "2" to "20"; a non-server type gives 20

@@ -181,7 +181,7 @@ Namespace V322toV62.UserAuth
                         ' Blank entries are numbered from i up to 20. For example, an Nds header
                         ' gives i = 2 and adds 19 blanks (2..20), 20 in all. With no header, 20
                         ' blanks are added, numbered "1" to "20".
-                        If i < 20 Then
+                        If i <= 20 Then
                             Dim k As Integer = i
                             While (k <= 20)
                                 datServerAuthentication = New V62_Param_CAuthenticationServerInfo

@@ -173,7 +173,7 @@ Namespace V32toV53.UserAuth
                         ' type is not "Server", or ServerType matches no case, intEntryNo stays 1.
                         ' The list then holds 20 blank entries "1" to "20" and DefaultServer is
                         ' not set.
-                        If intEntryNo < 20 Then
+                        If intEntryNo <= 20 Then
 
                             '残りの件数(~20)まで空文字の設定情報を追加する
                             For intIndex = intEntryNo To 20

@@ -152,7 +152,7 @@ Namespace V32toV62.UserAuth
                         End If
 
                         '【制限】未入力行を20件まで出力する
-                        If wkverLimit < 20 Then
+                        If wkverLimit <= 20 Then
                             For i = wkverLimit To 20
                                 Dim objAuthenticationServerInfo As New DataObjectV62.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 ' Blank rows carry only their Index. Their other fields keep the

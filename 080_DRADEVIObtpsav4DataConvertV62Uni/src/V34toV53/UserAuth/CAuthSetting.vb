@@ -141,7 +141,7 @@ Namespace V34toV53.UserAuth
 						' Pads the list with blank entries numbered listIndex through 20
 						' inclusive. Example: the primary server plus 3 extra domains leaves
 						' listIndex at 5, so entries 5 to 20 are added, 20 in all.
-						If (listIndex < 20) Then
+						If (listIndex <= 20) Then
 							For i = listIndex To 20
 								Dim authenticationServerInfo As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo()
 								authenticationServerInfo.Index = i.ToString()

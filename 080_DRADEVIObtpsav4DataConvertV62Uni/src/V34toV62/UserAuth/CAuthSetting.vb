@@ -142,7 +142,7 @@ Public Class CAuthSetting
                     ' number. Example: Active Directory with 3 domains leaves the counter at 5, so
                     ' slots 5 to 20 add 16 blanks, for 20 entries in all. Nds or Ntlm start
                     ' padding at 2.
-                    If iAuthenticationServerIndex < 20 Then
+                    If iAuthenticationServerIndex <= 20 Then
                         For i As Integer = iAuthenticationServerIndex To 20
                             AuthenticationServerInfo = New DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             AuthenticationServerInfo.Index = i.ToString

@@ -145,7 +145,7 @@ Namespace V40toV53.UserAuth
                         ' entries. With Nds it adds 2 to 20, 19 entries after slot 1. With Active
                         ' Directory and 3 domains it adds 5 to 20, so 1 + 3 + 16 = 20. With 25
                         ' domains intListCount reaches 21 and nothing is added.
-                        If intListCount < 20 Then
+                        If intListCount <= 20 Then
                             Dim objAuthInfo As V53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             For intCount = intListCount To 20
                                 objAuthInfo = New V53.Device.UserAuth.Parameter.CAuthenticationServerInfo

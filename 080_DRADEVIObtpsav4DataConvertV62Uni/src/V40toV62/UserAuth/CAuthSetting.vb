@@ -155,7 +155,7 @@ Public Class CAuthSetting
                     End If
                     ' Placeholders carry only their Index and are numbered from index through 20.
                     ' With index 2, slots 2 to 20 get 19 placeholders.
-                    If index < 20 Then
+                    If index <= 20 Then
                         For i = index To 20
                             ' This is declared inside the loop with New, so each slot gets its own
                             ' object.
