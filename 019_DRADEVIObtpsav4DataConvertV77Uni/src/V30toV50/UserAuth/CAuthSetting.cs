@@ -119,9 +119,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV50.UserAuth
             dest.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList = new DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CActiveDirectoryDomainInfoList();
             for (intCnt = 0; intCnt <= source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1; intCnt++)
             {
-                // The same activeDirectoryDomainInfo variable is passed by ref on every pass.
-                // ConvertList creates a new object only when it is null, so the first call creates
-                // it and later calls receive that same object.
+                // Reset on every pass so that ConvertList creates a new object for each domain.
+                activeDirectoryDomainInfo = null;
                 dest.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[intCnt], ref activeDirectoryDomainInfo));
             }
 

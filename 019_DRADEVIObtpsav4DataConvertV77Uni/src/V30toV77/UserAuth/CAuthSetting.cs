@@ -118,6 +118,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV77.UserAuth
             int srtCount = source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1;
             for (i = 0; i <= srtCount; i++)
             {
+                sActiveDirectoryDomainInfo = null;
                 sServerSetting.ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[i], ref sActiveDirectoryDomainInfo));
             }
                       

@@ -127,9 +127,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V322toV77.UserAuth
             // ・ ・アクティブディレクトリ サーバー情報（Index別）
             for (int index = 0, loopTo = source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1; index <= loopTo; index++)
             {
-                // The same adSvrInfo variable is passed by ref on every pass. After the first pass
-                // it is no longer null, so ConvertList fills and returns that one object again
-                // instead of creating a new one.
+                // Reset on every pass so that ConvertList creates a new object for each domain.
+                adSvrInfo = null;
                 serverSetting.ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[index],
                                                                             ref adSvrInfo));
             }

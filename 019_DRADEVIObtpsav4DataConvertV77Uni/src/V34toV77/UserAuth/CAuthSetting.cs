@@ -111,6 +111,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
             int max = source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1;
             for (ndx = 0; ndx <= max; ndx++)
             {
+                act = null;
                 serv.ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[ndx], ref act));
             }
             // 認証サーバー情報リスト
