@@ -92,10 +92,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV79.UserAuth
 			dest.AuthMode.ServerSetting.AuthenticationWithPassword = source.AuthMode.ServerSetting.AuthenticationWithPassword;
 			dest.AuthMode.ServerSetting.DefaultActiveDirectoryDomain = source.AuthMode.ServerSetting.DefaultActiveDirectoryDomain;
 			dest.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList = new v4.DataObjectV79.Device.UserAuth.Parameter.CActiveDirectoryDomainInfoList();
-			// Reuses one info object for every entry: the first call creates it and later calls
-			// overwrite and re-add that same instance.
 			for (i = 0; (i <= (source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1)); i++)
 			{
+				info = null;
 				dest.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Add(CAuthSetting.ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[i], ref info));
 			}
 			// NoCnt is the next free server slot number; it stays 1 when no server entry is

@@ -85,8 +85,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.UserAuth
 			{
 				functionLimit.EnablePrint2 = "Off";
 			}
-			// The same object is passed by ref on every loop pass, so ConvertList reuses it once
-			// it has been created.
 			CActiveDirectoryDomainInfo domainInfo = null;
 			serverSetting.ServerType = source.AuthMode.ServerSetting.ServerType;
 			serverSetting.ActiveDirectoryDomain = source.AuthMode.ServerSetting.ActiveDirectoryDomain;
@@ -99,6 +97,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.UserAuth
 			int lastDomainIndex = source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1;
 			for (index = 0; index <= lastDomainIndex; index++)
 			{
+				domainInfo = null;
 				serverSetting.ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[index], ref domainInfo));
 			}
 			int nextServerIndex = 1;

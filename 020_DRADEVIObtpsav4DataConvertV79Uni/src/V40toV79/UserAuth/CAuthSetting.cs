@@ -146,6 +146,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV79.UserAuth
             paramserverSetting.ActiveDirectoryDomainInfoList = new Device.UserAuth.Parameter.CActiveDirectoryDomainInfoList();
             for (int i = 0; i <= source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1; ++i)
             {
+                paramactiveDirectoryInfo = null;
                 paramserverSetting.ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[i], ref paramactiveDirectoryInfo));
             }
 
