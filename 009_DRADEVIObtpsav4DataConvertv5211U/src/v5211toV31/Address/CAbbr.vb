@@ -214,7 +214,7 @@ Namespace v5211toV31.Address
 
                             ' Both compared values must be non-null or Equals throws. When neither
                             ' matches, dest's CommLine is left untouched.
-                            If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3")) OrElse (source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4")) Then
+                            If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3")) OrElse (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4")) Then
                                 .CommLine = "None"
                             End If
 

@@ -266,9 +266,8 @@ Namespace v5211toV32.Address
                             .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
                             ' Source Line must not be Nothing, since Equals is called on it.
-                            ' CommLine is only read when Line is not "Line3". When neither branch
-                            ' matches, dest CommLine keeps its current value.
-                            If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+                            ' When neither branch matches, dest CommLine keeps its current value.
+                            If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
                                 .CommLine = "None"
                             End If
 

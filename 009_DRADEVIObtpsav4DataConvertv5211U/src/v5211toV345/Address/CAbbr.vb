@@ -218,11 +218,10 @@ Namespace v5211toV345.Address
                         With .CommLine
                             .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
-                            ' If the source Line is Line3, or the source CommLine is Line4, the
+                            ' If the source Line is Line3 or Line4, the
                             ' destination CommLine becomes "None"; any other value leaves it as it
-                            ' is. Equals is called on these strings, so Line must not be Nothing,
-                            ' and neither may CommLine when Line is not Line3.
-                            If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") = True OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") = True) Then
+                            ' is. Equals is called on Line, so it must not be Nothing.
+                            If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") = True OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") = True) Then
                                 .CommLine = "None"
                             End If
                         End With

@@ -216,9 +216,9 @@ Public Class CAbbr
                         .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
 
                         ' After Line is copied, CommLine is forced to "None" when the source Line
-                        ' is "Line3" or the source CommLine is "Line4". Both source strings must
-                        ' be non-null, because Equals is called on them.
-                        If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4")) Then
+                        ' is "Line3" or "Line4". The source Line must
+                        ' be non-null, because Equals is called on it.
+                        If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4")) Then
                             .CommLine = "None"
                         End If
 

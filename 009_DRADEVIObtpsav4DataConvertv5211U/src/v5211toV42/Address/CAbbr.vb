@@ -186,10 +186,10 @@ Public Class CAbbr
 
                         ' CommLine3,4 -> None (IAL対応)
                         .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
-                        ' Equals is called on both values, so Line and CommLine must not be
+                        ' Equals is called on Line, so it must not be
                         ' Nothing here.
                         If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse _
-                                source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+                                source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
                             .CommLine = "None"
                         End If
                     End With

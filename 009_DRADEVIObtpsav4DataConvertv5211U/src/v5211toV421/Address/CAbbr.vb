@@ -261,7 +261,7 @@ Namespace v5211toV421.Address
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
 
                             ' 内線3・内線4のデータが飛んできたら、"内線3使用対象外"をセットする
-                            If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4")) Then
+                            If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4")) Then
                                 ' Assigned after the plain copy of Line, so entries on these lines
                                 ' end with "None" here instead of a copied value.
                                 .CommLine = "None"

@@ -210,7 +210,7 @@ Namespace v5211toV422.Address
                         With .CommLine
                             .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
-                            If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") = True OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") = True) Then
+                            If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") = True OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") = True) Then
                                 '3,4回線の場合には、強制的に回線なしとする
                                 .CommLine = "None"
                             End If

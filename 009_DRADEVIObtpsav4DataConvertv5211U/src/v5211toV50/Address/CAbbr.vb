@@ -253,7 +253,7 @@ Public Class CAbbr
                         .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
                         ' If the line is Line3 or Line4, the value to be sent will be None
                         If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") _
-                            OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+                            OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
                             ' Overrides the CommLine copied with the rest of the line data, so
                             ' this assignment has to stay after the copy.
                             .CommLine = "None"
