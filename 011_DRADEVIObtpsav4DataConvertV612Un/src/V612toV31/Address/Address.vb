@@ -241,10 +241,10 @@ Namespace V612toV31.Address
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
 
                             ' The destination CommLine is set to "None" when the source Line is
-                            ' "Line3" or the source CommLine is "Line4". Otherwise it is not
-                            ' written at all. Both source values must be non-Nothing, since Equals
-                            ' is called on them.
-                            If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3")) OrElse (source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4")) Then
+                            ' "Line3" or "Line4". Otherwise it is not
+                            ' written at all. The source Line must be non-Nothing, since Equals
+                            ' is called on it.
+                            If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3")) OrElse (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4")) Then
                                 .CommLine = "None"
                             End If
                         End With

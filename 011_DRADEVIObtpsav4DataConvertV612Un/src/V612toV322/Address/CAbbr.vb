@@ -218,10 +218,9 @@ Public Class CAbbr
                     With .CommLine      'CCommLine
                         .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
                         .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
-                        ' Equals is called on the source values, so Line must not be Nothing, and
-                        ' CommLine must not be Nothing unless Line is "Line3". A match sets the
+                        ' Equals is called on the source Line, so it must not be Nothing. A match sets the
                         ' dest CommLine to "None", while Line keeps the source value.
-                        If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+                        If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
                             .CommLine = "None"
                         End If
                     End With

@@ -207,7 +207,7 @@ Namespace V612toV34.Address
                             '旧データにてLine3、Line4設定時BT版では、利用不可である為、Noneに設定する
                             If _
                                 source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") _
-                                OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") _
+                                OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") _
                                 Then
                                 .CommLine = "None"
                             End If

@@ -297,11 +297,11 @@ Namespace V612toV345.Address
                             .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
 
-                            ' When the source Line is "Line3" or the source's inner CommLine is
+                            ' When the source Line is "Line3" or
                             ' "Line4", the inner CommLine is forced to "None", while .Line keeps
-                            ' the source value. Equals throws if either string is Nothing.
+                            ' the source value. Equals throws if Line is Nothing.
                             If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse _
-                                source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+                                source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
 
                                 .CommLine = "None"
                             End If

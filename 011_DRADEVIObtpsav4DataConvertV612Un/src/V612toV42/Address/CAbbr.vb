@@ -211,11 +211,11 @@ Public Class CAbbr
                         .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
                         .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
 
-                        ' When the source line is "Line3", or the source CommLine is "Line4", the
+                        ' When the source line is "Line3" or "Line4", the
                         ' destination CommLine becomes "None". Otherwise it keeps whatever value
                         ' it already had.
                         If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") _
-                            OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+                            OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
                             .CommLine = "None"
                         End If
                     End With

@@ -215,9 +215,9 @@ Public Class CAbbr
                     With .CommLine
                         .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
                         .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
-                        ' Line is copied first. Then, if the source Line is "Line3" or the source
-                        ' CommLine is "Line4", CommLine is set to "None".
-                        If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+                        ' Line is copied first. Then, if the source Line is "Line3" or
+                        ' "Line4", CommLine is set to "None".
+                        If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
                             .CommLine = "None"
                         End If
                     End With

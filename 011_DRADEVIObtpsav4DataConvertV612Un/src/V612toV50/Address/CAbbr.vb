@@ -227,10 +227,10 @@ Namespace V612toV50.Address
                         With .CommLine
                             .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
-                            ' A source on Line3, or with CommLine Line4, gets CommLine "None" in
+                            ' A source on Line3 or Line4 gets CommLine "None" in
                             ' the destination, while Line is still copied unchanged. Equals is
-                            ' called on both source values, so neither may be Nothing.
-                            If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+                            ' called on the source Line, so it may not be Nothing.
+                            If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
                                 .CommLine = "None"
                             End If
                         End With
