@@ -244,8 +244,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV31.Address
             objCommLine.IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo;
             objCommLine.Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line;
             // Line 3 and Line 4 map to "None" in the CommLine field, while Line is still copied
-            // unchanged above; the second test reads CommLine, not Line.
-            if ((source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3")) || (source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4")))
+            // unchanged above.
+            if ((source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3")) || (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4")))
             {
                 objCommLine.CommLine = "None";
             }
