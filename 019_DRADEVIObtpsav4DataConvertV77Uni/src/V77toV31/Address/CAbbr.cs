@@ -195,10 +195,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV31.Address {
 										source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo;
 			lst.FaxConfiguration.FaxCommonMode.CommLine.Line = 
                                         source.FaxConfiguration.FaxCommonMode.CommLine.Line;
-            // When the source line is Line3 or its CommLine is Line4, the destination CommLine is
+            // When the source line is Line3 or Line4, the destination CommLine is
             // set to "None"; otherwise CommLine keeps whatever value dest already had.
             if(source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") ||
-            	source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4")){
+            	source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4")){
 				lst.FaxConfiguration.FaxCommonMode.CommLine.CommLine = "None";
 			}
             lst.FaxConfiguration.FaxCommonMode.IsOverseas = source.FaxConfiguration.FaxCommonMode.IsOverseas;

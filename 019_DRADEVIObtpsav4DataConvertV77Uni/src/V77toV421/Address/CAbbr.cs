@@ -201,7 +201,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV421.Address
 						s.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo;
 						s.FaxConfiguration.FaxCommonMode.CommLine.Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line;
 						//V6固有値ならCommLineはNoneに変換する
-						if ((source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3")) || (source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4")))
+						if ((source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3")) || (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4")))
 						{
 							s.FaxConfiguration.FaxCommonMode.CommLine.CommLine = "None";
 						}

@@ -240,7 +240,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV422.Address
 			// When the source line is Line3 or Line4, the CommLine value is set to "None" after
 			// Line has already been copied, so Line itself still holds the source value.
 			if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") ||
-				source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4"))
+				source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4"))
 			{
 				destAbbr.FaxConfiguration.FaxCommonMode.CommLine.CommLine = "None";
 			}
