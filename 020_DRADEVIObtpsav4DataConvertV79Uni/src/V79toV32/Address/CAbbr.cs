@@ -235,10 +235,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV32.Address
             CCommLine destCommLine = destFaxCommonMode.CommLine;
             destCommLine.IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo;
             destCommLine.Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line;
-            // When the source line is "Line3" or its CommLine is "Line4", the destination CommLine
+            // When the source line is "Line3" or "Line4", the destination CommLine
             // is set to "None". Otherwise the destination's existing CommLine value is left
             // untouched.
-            if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") || source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4"))
+            if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") || source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4"))
             {
                 destCommLine.CommLine = "None";
             }

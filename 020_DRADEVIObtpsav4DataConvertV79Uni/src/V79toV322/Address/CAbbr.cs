@@ -287,7 +287,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV322.Address
             // 変換元と変換先で、回線選択の指定できる値が変わった場合の設定
             // ATDOT-9956の対応に伴い、３拠点制対象機以外は拠点間指定無しをNoneに設定する。			
             if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") ||
-                    source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4"))
+                    source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4"))
             {
                 dest_CommLine.CommLine = "None";
             }

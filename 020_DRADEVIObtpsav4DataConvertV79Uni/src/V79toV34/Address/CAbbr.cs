@@ -254,10 +254,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV34.Address
 			yen_objCommLine.IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo;
 			yen_objCommLine.Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line;
 
-			// When the source line is "Line3", or its CommLine is "Line4", the destination
+			// When the source line is "Line3" or "Line4", the destination
 			// CommLine is set to "None"; otherwise it keeps whatever value dest already had.
 			if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") ||
-					source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4"))
+					source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4"))
 			{
 				yen_objCommLine.CommLine = "None";
 			}

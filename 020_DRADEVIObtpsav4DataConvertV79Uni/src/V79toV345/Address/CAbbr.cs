@@ -286,7 +286,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV345.Address
                         // CommLine becomes "None" for Line3/Line4 sources; otherwise the
                         // destination CommLine keeps its prior value and is not copied from the
                         // source.
-                        if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") || source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4")) //Line3,Line4の場合None
+                        if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") || source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4")) //Line3,Line4の場合None
                         {
                             dest_CommLine.CommLine = "None";
                         }

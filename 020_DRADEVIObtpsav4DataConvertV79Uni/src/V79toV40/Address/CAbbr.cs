@@ -245,9 +245,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV40.Address
 				var commline = fcm.CommLine;
 				commline.IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo;
 				commline.Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line;
-				// When the source line is Line3, or the source CommLine is Line4, the V40 CommLine
+				// When the source line is Line3 or Line4, the V40 CommLine
 				// is set to "None". Line is still copied from the source above.
-				if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") || source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4"))
+				if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") || source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4"))
 				{
 					commline.CommLine = "None";
 				}

@@ -235,7 +235,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV42.Address
 
             // 既設Line3/Line4削除対応
             if ((source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3")) ||
-                (source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4")))
+                (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4")))
             {
                 // Only CommLine is reset here. Line keeps the value copied from the source just
                 // above.

@@ -275,7 +275,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV421.Address
                         // Line3 and Line4 have no equivalent on the target, so a destination on
                         // either line gets CommLine set to "None".
                         if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") ||
-                            source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4"))
+                            source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4"))
                         {
                             // Set after Line was copied, so for these lines the target carries
                             // both the copied Line and CommLine "None".

@@ -230,7 +230,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV422.Address
             retCommLine.IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo;
             retCommLine.Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line;
             if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3")
-                || source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4"))
+                || source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4"))
             {
                 retCommLine.CommLine = "None";
             }

@@ -233,10 +233,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV50.Address
             localDest.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo;
             localDest.FaxConfiguration.FaxCommonMode.CommLine.Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line;
 
-            // The first test reads Line and the second reads the nested CommLine value. When
+            // Both tests read Line. When
             // either matches, CommLine is set to "None" while Line keeps the copied value.
             if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") ||
-                source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4"))
+                source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4"))
             {
                 localDest.FaxConfiguration.FaxCommonMode.CommLine.CommLine = "None";
             }
