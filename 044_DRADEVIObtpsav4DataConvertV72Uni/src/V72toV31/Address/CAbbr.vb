@@ -243,9 +243,9 @@ Namespace V72toV31.Address
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
                             ' 2016/11/20 Add -Sta-
                             If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse
-                                                                                           source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
-                                ' Applies when the source Line is "Line3" or the source CommLine
-                                ' is "Line4". Only CommLine becomes "None"; .Line keeps the value
+                                                                                           source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
+                                ' Applies when the source Line is "Line3" or
+                                ' "Line4". Only CommLine becomes "None"; .Line keeps the value
                                 ' copied from the source above.
                                 .CommLine = "None"
                             End If
