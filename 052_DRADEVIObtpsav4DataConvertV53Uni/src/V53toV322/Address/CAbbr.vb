@@ -331,7 +331,7 @@ Namespace V53toV322.Address
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
 
                             If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") = True) _
-                                OrElse (source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") = True) Then
+                                OrElse (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") = True) Then
 
                                 .CommLine = "None"
 

@@ -300,7 +300,7 @@ Namespace V53toV34.Address
             ' value it already held, which matters when an existing entry is reused by
             ' MoveCollection.
             If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse _
-               source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") = True Then
+               source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") = True Then
                 destCommLine.CommLine = "None"              '相当するものが無いことへの対策
             End If
             destCommLine = Nothing
