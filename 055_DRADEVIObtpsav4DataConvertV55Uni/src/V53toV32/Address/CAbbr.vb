@@ -223,7 +223,7 @@ Public Class CAbbr
                         .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
 
                         'Line3、Line4が指定されている場合、Noneに変換する
-                        If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4")) Then
+                        If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4")) Then
                             .CommLine = "None"
                         End If
                     End With

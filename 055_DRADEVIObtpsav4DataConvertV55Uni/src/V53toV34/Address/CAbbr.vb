@@ -240,7 +240,7 @@ Namespace V53toV34.Address
 
                             ' Ver.3.4の仕様上、暫定拡張定型表情報項目の「3. Device設定 送信方式、4. Serverへの反映」により決定する。
                             If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse _
-                                source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4")) Then
+                                source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4")) Then
 
                                 .CommLine = "None"
 

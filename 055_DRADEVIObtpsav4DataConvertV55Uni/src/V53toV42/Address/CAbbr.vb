@@ -249,7 +249,7 @@ Public Class CAbbr
                         'CR#4676_Parent#4650 Pre-check fax [Fax over IP]. Start - 20111215
                         'Reason:If setting Line3 or Line4 on Kigashi, the value of CommLine will be blank. 
                         If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse _
-                           source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4")) Then
+                           source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4")) Then
 
                             .CommLine = "None"
                         End If

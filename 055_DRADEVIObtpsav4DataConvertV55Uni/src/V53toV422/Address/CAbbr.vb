@@ -298,7 +298,7 @@ Public Class CAbbr
 						' When this holds, CommLine is forced to "None", while Line keeps the
 						' value copied just above.
 						If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse _
-							 source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+							 source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
 							.CommLine = "None"
 						End If
 					End With

@@ -209,10 +209,10 @@ Public Class CAbbr
                     With .CommLine
                         .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
                         .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
-                        ' For a source on Line3, or one whose CommLine is Line4, the destination
+                        ' For a source on Line3 or Line4, the destination
                         ' CommLine becomes "None"; otherwise it keeps its prior value. This runs
                         ' after Line is copied and does not change Line.
-                        If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+                        If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
                             .CommLine = "None"
                         End If
                     End With

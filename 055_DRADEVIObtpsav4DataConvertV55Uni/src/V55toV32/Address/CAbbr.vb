@@ -244,7 +244,7 @@ Namespace V55toV32.Address
                             .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
                             If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") _
-                                OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+                                OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
                                 .CommLine = "None"
                             End If
                         End With

@@ -271,12 +271,12 @@ Namespace V55toV322.Address
                         With .CommLine
                             .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
-                            ' Equals is called on both Line and CommLine, so neither may be
+                            ' Equals is called on Line, so it may not be
                             ' Nothing. When the test holds, CommLine becomes "None". Otherwise it
                             ' keeps whatever value dest already had, while Line above is copied
                             ' unchanged, including "Line3".
                             If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") _
-                                OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4")) Then
+                                OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4")) Then
                                 .CommLine = "None"
                             End If
                         End With

@@ -293,7 +293,7 @@ Public Class CAbbr
 
                         'Lin3, Lin4の場合
                         If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") = True OrElse _
-                           source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") = True Then
+                           source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") = True Then
                             .CommLine = "None"
                         End If
 

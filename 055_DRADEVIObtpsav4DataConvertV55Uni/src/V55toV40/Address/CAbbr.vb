@@ -360,15 +360,13 @@ Public Class CAbbr
 #Region "CommLine"
 
                     ' Line is copied unchanged. CommLine is set only when the source Line is
-                    ' "Line3" or the source CommLine.CommLine is "Line4", and then to "None". In
+                    ' "Line3" or "Line4", and then to "None". In
                     ' every other case dest keeps the CommLine it already had.
                     .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
                     .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
-                    ' Line must not be Nothing, since Equals is called on it. Because of OrElse,
-                    ' the source CommLine.CommLine is read only when Line is not "Line3", and it
-                    ' must then be non-Nothing too.
+                    ' Line must not be Nothing, since Equals is called on it.
                     If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3")) OrElse _
-                       (source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4")) Then
+                       (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4")) Then
                         .CommLine = "None"
                     End If
 

@@ -280,7 +280,7 @@ Namespace V55toV42.Address
                             ' while Line itself was already copied unchanged above. Equals is
                             ' called on the source strings, so they must not be Nothing.
                             If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse _
-                                source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4")) Then
+                                source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4")) Then
 
                                 .CommLine = "None"
 

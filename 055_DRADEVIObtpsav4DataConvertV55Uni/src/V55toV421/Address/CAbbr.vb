@@ -279,7 +279,7 @@ Public Class CAbbr
                         .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
                         ' This check runs after Line is copied. Line therefore keeps the source
                         ' value, and only CommLine is set to "None".
-                        If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+                        If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
                             .CommLine = "None"
                         End If
                     End With

@@ -271,7 +271,7 @@ Namespace V55toV422.Address
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
                             '20120813 Line3でCommLineを削除
                             If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse _
-                                source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+                                source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
                                 ' Outside this case the nested CommLine is never copied from the
                                 ' source, so it keeps the value already in dest.
                                 .CommLine = "None"
