@@ -232,11 +232,10 @@ Namespace V53toV421.Address
                             .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
                             ' The older format cannot hold these line choices, so CommLine is
-                            ' reset to "None" after the copy. Line must not be Nothing, and
-                            ' CommLine must not be either when Line is not "Line3", since Equals
-                            ' is called on them.
+                            ' reset to "None" after the copy. Line must not be Nothing, since
+                            ' Equals is called on it.
                             If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") _
-                                    OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4")) Then
+                                    OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4")) Then
                                 .CommLine = "None"
                             End If
                         End With
