@@ -293,7 +293,7 @@ Namespace V54toV31.Address
                             '' LoadしてもValidate時にエラーとなるため
                             '' NEXT_DOC対応
                             If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") _
-                                OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+                                OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
                                 ' Only CommLine is reset; the Line value copied above stays as it
                                 ' was.
                                 .CommLine = "None"
