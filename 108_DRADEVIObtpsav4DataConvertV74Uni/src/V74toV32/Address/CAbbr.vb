@@ -268,11 +268,11 @@ Namespace V74toV32.Address
                         With .CommLine
                             .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
-                            ' If the source Line is "Line3" or the source CommLine is "Line4",
+                            ' If the source Line is "Line3" or "Line4",
                             ' CommLine becomes "None", while Line has already been copied
-                            ' unchanged. A Nothing value in either property throws on Equals.
+                            ' unchanged. A Nothing Line throws on Equals.
                             If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse _
-                                source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4")) Then
+                                source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4")) Then
                                 .CommLine = "None"
                             End If
                         End With
