@@ -231,12 +231,12 @@ Namespace V521toV421.Address
                         With .CommLine
                             .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
-                            ' When the source Line is "Line3" or its CommLine is "Line4", the
+                            ' When the source Line is "Line3" or "Line4", the
                             ' destination CommLine becomes "None", while Line is still copied
-                            ' unchanged above. Both source strings must be non-null because Equals
-                            ' is called on them.
+                            ' unchanged above. The source Line must be non-null because Equals
+                            ' is called on it.
                             If ((source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3")) _
-                                OrElse (source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4"))) Then
+                                OrElse (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4"))) Then
                                 .CommLine = "None"
                             End If
                         End With
