@@ -270,7 +270,7 @@ Namespace V53toV345.Address
                             '   LineがLine3のとき、CommLineをNoneにする
                             '----------------------------------------------------------------------
                             If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") _
-                            OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+                            OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
                                 ' Only CommLine is reset here. Line keeps the value copied from
                                 ' the source, so "Line3" is still carried over.
                                 .CommLine = "None"
