@@ -195,7 +195,7 @@ Namespace v52toV50.Address
                             ' set to "None" when the source names Line3 or Line4 in the fields
                             ' tested here.
                             If [source].FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse _
-                               [source].FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+                               [source].FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
                                 .CommLine = "None"
                             End If
                         End With
