@@ -223,7 +223,7 @@ Public Class CAbbr
 
                         ' 2018/02/23 ラインパラメーターの有無
                         If [source].FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse
-                           [source].FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+                           [source].FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
                             .CommLine = "None"
                         End If
                     End With
