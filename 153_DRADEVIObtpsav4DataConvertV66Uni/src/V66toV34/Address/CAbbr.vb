@@ -250,7 +250,7 @@ Namespace V66toV34.Address
                             .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
                             If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse _
-                            source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+                            source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
                                 .CommLine = "None"
                             End If
                         End With

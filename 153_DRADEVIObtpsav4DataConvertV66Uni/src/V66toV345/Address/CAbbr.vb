@@ -216,10 +216,10 @@ Namespace V66toV345.Address
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
 
                             ' Line is copied first, so for these two values only the V345 CommLine
-                            ' is forced to "None". Both source strings must be non-Nothing,
+                            ' is forced to "None". The source Line must be non-Nothing,
                             ' because calling Equals on Nothing throws.
                             If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") _
-                            OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+                            OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
                                 .CommLine = "None"
                             End If
                         End With
