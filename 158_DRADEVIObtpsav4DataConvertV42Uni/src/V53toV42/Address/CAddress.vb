@@ -196,7 +196,7 @@ Namespace V53toV42.Address
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
                             ' This reset runs after the Line copy above, so "None" takes
                             ' precedence over the copied value.
-                            If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+                            If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
                                 .CommLine = "None"
                             End If
                         End With
