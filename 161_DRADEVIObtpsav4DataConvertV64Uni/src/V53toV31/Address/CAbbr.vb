@@ -278,11 +278,11 @@ Namespace V53toV31.Address
                             .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
                             ' The destination CommLine is set to None only when the source Line is
-                            ' Line3 or the source CommLine is Line4. Otherwise it keeps the value
-                            ' already in dest. Both source strings must not be Nothing, since
-                            ' Equals is called on them.
+                            ' Line3 or Line4. Otherwise it keeps the value
+                            ' already in dest. The source Line must not be Nothing, since
+                            ' Equals is called on it.
                             If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") _
-                                OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+                                OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
                                 .CommLine = "None"
                             End If
 

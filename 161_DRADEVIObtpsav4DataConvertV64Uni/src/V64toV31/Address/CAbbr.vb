@@ -280,7 +280,7 @@ Namespace V64toV31.Address
 							.IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
 							.Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
 
-							If ((Not source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3")) AndAlso (Not source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4"))) = False Then
+							If ((Not source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3")) AndAlso (Not source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4"))) = False Then
 								.CommLine = "None"
 
 							End If

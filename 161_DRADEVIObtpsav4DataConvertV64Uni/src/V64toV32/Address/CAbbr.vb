@@ -238,7 +238,7 @@ Namespace V64toV32.Address
                         .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
                         ' Under this condition the V32 CommLine becomes "None". Line itself is
                         ' still copied unchanged.
-                        If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") = True OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") = True) Then
+                        If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") = True OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") = True) Then
                             .CommLine = "None"
                         End If
                     End With

@@ -235,7 +235,7 @@ Namespace V64toV322.Address
                             ' Equals is called on the source strings, so the values it is called
                             ' on must not be Nothing here.
                             If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse _
-                     source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+                     source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
                                 .CommLine = "None"
                             End If
                         End With

@@ -250,11 +250,11 @@ Namespace V64toV34.Address
                     With .CommLine
                         .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
                         .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
-                        ' Equals is called on the source values, so both must be non-Nothing or a
+                        ' Equals is called on the source Line, so it must be non-Nothing or a
                         ' NullReferenceException is thrown. Line is copied unchanged above; only
                         ' the CommLine value becomes None.
                         If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse _
-                           source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+                           source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
                             .CommLine = "None"
                         End If
                     End With

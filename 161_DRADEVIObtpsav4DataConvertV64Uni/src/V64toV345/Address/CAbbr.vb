@@ -238,12 +238,12 @@ Namespace V64toV345.Address
                         With .CommLine
                             .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
-                            ' When the source Line is Line3, or the source CommLine is Line4, the
+                            ' When the source Line is Line3 or Line4, the
                             ' destination CommLine becomes None. Otherwise CommLine is left as it
-                            ' was. Equals is called on both source values, so neither may be
+                            ' was. Equals is called on the source Line, so it may not be
                             ' Nothing.
                             If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse _
-                               source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
+                               source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
                                 .CommLine = "None"
                             End If
 

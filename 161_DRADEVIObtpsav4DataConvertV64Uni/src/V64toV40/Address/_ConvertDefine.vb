@@ -271,7 +271,7 @@ Namespace V64toV40.Address
 							.IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
 							.Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
 							If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") = True) _
-							OrElse (source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") = True) Then
+							OrElse (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") = True) Then
 								.CommLine = "None"		'3,4に設定されている場合、Noneにする（CF2-2049 2012.02.23）
 							End If
 

@@ -282,11 +282,11 @@ Namespace V64toV401.Address
             commLine = faxCommon.CommLine
             commLine.IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
             commLine.Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
-            ' Both source values must be non-null, since Equals on Nothing throws. OrElse skips
-            ' the second test when Line is "Line3". When neither test matches, commLine.CommLine
+            ' The source Line must be non-null, since Equals on Nothing throws. When neither
+            ' test matches, commLine.CommLine
             ' keeps the value dest already held, because it is never copied from source.
             If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse _
-                source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") = True Then
+                source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") = True Then
                 commLine.CommLine = "None"
             End If
             commLine = Nothing

@@ -210,7 +210,7 @@ Namespace V64toV421.Address
 						.IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
 						.Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
 						'V6固有値ならCommLineはNoneに変換する
-						If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3")) OrElse (source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4")) Then
+						If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3")) OrElse (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4")) Then
 							.CommLine = "None"
 						End If
 					End With

@@ -287,11 +287,11 @@ Namespace V64toV50.Address
                         With .CommLine
                             .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
-                            ' When the source line is Line3 or the source's inner comm line is
+                            ' When the source line is Line3 or
                             ' Line4, the inner CommLine value becomes "None". Otherwise that value
                             ' is left as dest already held it.
                             If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse _
-                                source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4")) Then
+                                source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4")) Then
                                 .CommLine = "None"
                             End If
                         End With
