@@ -82,9 +82,9 @@ Public Class CAuthSetting
                         'EnablePrint
                         'IsEnablePrintSend 
                         If source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = True Then
-                            .EnablePrint2 = "All"
+                            .EnablePrintSend2 = "All"
                         Else
-                            .EnablePrint2 = "Off"
+                            .EnablePrintSend2 = "Off"
                         End If
                         'IsEnableFaxSend 
                         If source.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = True Then
