@@ -88,12 +88,9 @@ Namespace V515stoV612.UserAuth
 
                             'Print
                             If source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend Then
-                                ' This value is overwritten below from IsEnablePrint, so
-                                ' EnablePrint2 ends up following IsEnablePrint alone and
-                                ' IsEnablePrintSend has no effect on it.
-                                .EnablePrint2 = "All"
+                                .EnablePrintSend2 = "All"
                             Else
-                                .EnablePrint2 = "Off"
+                                .EnablePrintSend2 = "Off"
                             End If
 
                             'Send
@@ -107,9 +104,6 @@ Namespace V515stoV612.UserAuth
                             'Print
                             If source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint Then
 
-                                ' This runs after the PrintSend-based assignment and therefore
-                                ' decides the final EnablePrint2. Swapping the two blocks would
-                                ' change the result.
                                 .EnablePrint2 = "All"
 
                             Else
