@@ -98,9 +98,9 @@ Public Class CAuthSetting
                         End If
                         'Print
                         If source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = True Then
-                            .EnablePrint2 = "All"
+                            .EnablePrintSend2 = "All"
                         Else
-                            .EnablePrint2 = "Off"
+                            .EnablePrintSend2 = "Off"
                         End If
                         'FaxSend
                         If source.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = True Then
