@@ -90,9 +90,9 @@ Namespace V422toV69.UserAuth
                             End If
 
                             If source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = True Then
-                                .EnablePrint2 = "All"
+                                .EnablePrintSend2 = "All"
                             Else
-                                .EnablePrint2 = "Off"
+                                .EnablePrintSend2 = "Off"
                             End If
 
                             If source.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = True Then
