@@ -62,9 +62,9 @@ Public Class CAuthSetting
                         End If
                         'V4.1:ÉvÉäÉìÉgÅ¶ÉgÉâÉbÉNóp
                         If source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = True Then
-                            .EnablePrint2 = "All"
+                            .EnablePrintSend2 = "All"
                         Else
-                            .EnablePrint2 = "Off"
+                            .EnablePrintSend2 = "Off"
 
                         End If
                         'V4.1:FAXÅ¶Ej¼ÑýÄý Óème—p
