@@ -72,14 +72,10 @@ Public Class CAuthSetting
                         Else
                             .EnableScan2 = "Off"
                         End If
-                        ' EnablePrint2 set here is only provisional: the IsEnablePrint block below
-                        ' assigns it again on both branches, so IsEnablePrint alone decides the
-                        ' value. Keep that block after this one, or PrintSend would decide it
-                        ' instead.
                         If source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend Then
-                            .EnablePrint2 = "All"
+                            .EnablePrintSend2 = "All"
                         Else
-                            .EnablePrint2 = "Off"
+                            .EnablePrintSend2 = "Off"
                         End If
                         If source.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend Then
                             .EnableFaxSend2 = "All"
