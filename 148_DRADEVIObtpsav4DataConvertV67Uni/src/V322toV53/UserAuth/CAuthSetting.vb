@@ -87,9 +87,9 @@ Namespace V322toV53.UserAuth
                             End If
 
                             If source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend Then
-                                .EnablePrint2 = "All"
+                                .EnablePrintSend2 = "All"
                             Else
-                                .EnablePrint2 = "Off"
+                                .EnablePrintSend2 = "Off"
                             End If
 
                             If source.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend Then
