@@ -57,9 +57,9 @@ Namespace V31toV66.UserAuth
 								.EnableScan2 = "Off"
 							End If
 							If source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = True Then
-								.EnablePrint2 = "All"
+								.EnablePrintSend2 = "All"
 							Else
-								.EnablePrint2 = "Off"
+								.EnablePrintSend2 = "Off"
 							End If
 							If source.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = True Then
 								.EnableFaxSend2 = "All"

@@ -92,9 +92,9 @@ Namespace V512stoV66.UserAuth
 
                             'PrintSend 
                             If source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend Then
-                                .EnablePrint2 = "All"
+                                .EnablePrintSend2 = "All"
                             Else
-                                .EnablePrint2 = "Off"
+                                .EnablePrintSend2 = "Off"
                             End If
 
 
