@@ -71,15 +71,12 @@ Namespace V31toV53.UserAuth
                                 .EnableScan2 = "Off"
                             End If
 
-                            ' EnablePrint2 is assigned again from IsEnablePrint a few lines below,
-                            ' so the value set in this block is always overwritten and never
-                            ' reaches the result.
                             If source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend Then
                                 'IsEnablePrintをIsPrintSendに置き換える
-                                .EnablePrint2 = "All"
+                                .EnablePrintSend2 = "All"
                             Else
                                 'IsEnablePrintをIsPrintSendに置き換える
-                                .EnablePrint2 = "Off"
+                                .EnablePrintSend2 = "Off"
                             End If
 
                             If source.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend Then
@@ -88,9 +85,6 @@ Namespace V31toV53.UserAuth
                                 .EnableFaxSend2 = "Off"
                             End If
 
-                            ' This is the last assignment to EnablePrint2 for the server function
-                            ' limits, so IsEnablePrint decides the final value. EnablePrintSend2
-                            ' is not set in this block.
                             If source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint Then
                                 'IsEnablePrintSendをIsPrintに置き換える
                                 .EnablePrint2 = "All"
