@@ -83,9 +83,9 @@ Namespace V30toV53.UserAuth
                             End If
 
                             If source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend Then
-                                .EnablePrint2 = "All"   '旧Printに情報を移行する。
+                                .EnablePrintSend2 = "All"   '旧PrintSendに情報を移行する。
                             Else
-                                .EnablePrint2 = "Off"   '旧Printに情報を移行する。
+                                .EnablePrintSend2 = "Off"   '旧PrintSendに情報を移行する。
                             End If
 
                             If source.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend Then
@@ -95,9 +95,9 @@ Namespace V30toV53.UserAuth
                             End If
 
                             If source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint Then
-                                .EnablePrint2 = "All"       '旧PrintSendに情報を移行する。
+                                .EnablePrint2 = "All"       '旧Printに情報を移行する。
                             Else
-                                .EnablePrint2 = "Off"       '旧PrintSendに情報を移行する。
+                                .EnablePrint2 = "Off"       '旧Printに情報を移行する。
                             End If
 
                         End With
