@@ -129,7 +129,7 @@ Public Class CAuthSetting
 
                     '個別サーバデフォルト設定
                     'V30はサーバー最大数20
-                    If startPos < 20 Then
+                    If startPos <= 20 Then
 
                         ' Empty entries are numbered on from startPos up to 20. For example,
                         ' Active Directory with 3 domains gives entry 1, three domain entries,

@@ -118,8 +118,8 @@ Public Class CAuthSetting
                     ' the next free slot: 1 when nothing was added, 2 after the primary server,
                     ' plus one per copied domain. Example: Active Directory with 3 domains gives
                     ' wkCnt 5, so blanks 5 to 20 are added, 20 entries in all. The padding runs
-                    ' only while wkCnt is below 20.
-                    If wkCnt < 20 Then
+                    ' only while wkCnt is at most 20.
+                    If wkCnt <= 20 Then
                         For rowIndex As Integer = wkCnt To 20
                             Dim serverList As psa.v4.DataObjectV421.Device.UserAuth.Parameter.CAuthenticationServerInfo = New psa.v4.DataObjectV421.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             serverList.Index = rowIndex.ToString

@@ -128,7 +128,7 @@ Namespace V322toV421.UserAuth
                         ' ones. For example, NDS leaves intList at 2, so entries "2" to "20" are
                         ' added, giving 20 in all. Active Directory with 3 domains leaves intList
                         ' at 5, so 16 blank entries follow.
-                        If intList < 20 Then
+                        If intList <= 20 Then
                             Dim objInitial As DataObjectV421.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             ' i is reused from the loops above; each padded entry's Index is its
                             ' slot number as a string.

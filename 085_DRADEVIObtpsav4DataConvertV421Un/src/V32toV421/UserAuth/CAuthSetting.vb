@@ -150,7 +150,7 @@ Public Class CAuthSetting
                     End If
 
                     ' 後続リストを初期データで追加
-                    If nListNo < 20 Then
+                    If nListNo <= 20 Then
                         ' Fills the list with blank entries from position nListNo through 20, each
                         ' indexed by its position as text. With 3 AD domains nListNo is 5, so
                         ' entries "5" to "20" are added, 20 entries in all. With no server entries

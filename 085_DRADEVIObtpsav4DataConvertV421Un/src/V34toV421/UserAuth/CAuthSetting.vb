@@ -112,7 +112,7 @@ Namespace V34toV421.UserAuth
                             End Select
                         End If
                         ' その他のデータを初期化
-                        If cntSetting < 20 Then
+                        If cntSetting <= 20 Then
                             ' The upper bound is inclusive. Blank entries are numbered from
                             ' cntSetting, whatever Index values the domain entries carried over
                             ' from the source.

@@ -121,7 +121,7 @@ Namespace V40toV421.UserAuth
 						' adds blank slots 2 to 20. Active Directory with three domains reaches 5
 						' and adds slots 5 to 20. With nineteen or more domains it reaches 21 and
 						' adds none.
-						If indexRead < 20 Then
+						If indexRead <= 20 Then
 							For index As Integer = indexRead To 20
 								serverInfo = New DataObjectV421.Device.UserAuth.Parameter.CAuthenticationServerInfo
 								serverInfo.Index = index.ToString
