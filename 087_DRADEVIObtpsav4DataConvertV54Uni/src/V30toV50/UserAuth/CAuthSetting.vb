@@ -146,7 +146,7 @@ Public Class CAuthSetting
                     ' Pads the server list with blank entries up to index 20, each numbered by its
                     ' position. With no server auth, i stays 1, so indexes 1 to 20 are all blank.
                     ' For Nds or Ntlm, i is 2, so 19 blanks follow the single real entry.
-                    If i < 20 Then
+                    If i <= 20 Then
                         For index = i To 20
                             Dim tmpAuthenticationServerInfo As v4.DataObjectV50.Device.UserAuth.Parameter.CAuthenticationServerInfo = New v4.DataObjectV50.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             tmpAuthenticationServerInfo.Index = index.ToString

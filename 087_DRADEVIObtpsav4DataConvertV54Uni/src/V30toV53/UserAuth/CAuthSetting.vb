@@ -154,7 +154,7 @@ Namespace V30toV53.UserAuth
                         ' Empty entries pad the list, with Index running from AuthServerNum to 20.
                         ' Example: Nds gives AuthServerNum 2 and adds 19 entries "2".."20". A
                         ' non-server AuthType adds "1".."20".
-                        If AuthServerNum < 20 Then
+                        If AuthServerNum <= 20 Then
                             For i = AuthServerNum To 20
                                 Dim objAuthSvr As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 objAuthSvr.Index = i.ToString

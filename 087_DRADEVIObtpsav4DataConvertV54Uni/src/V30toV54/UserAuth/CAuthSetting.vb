@@ -134,7 +134,7 @@ Namespace V30toV54.UserAuth
                         ' Example: ActiveDirectory with 3 domains gives lastIndex 5, so blank
                         ' entries 5 to 20 are added, 20 entries in all. With no server entry,
                         ' blanks 1 to 20 are added.
-                        If lastIndex < 20 Then
+                        If lastIndex <= 20 Then
                             For i = lastIndex To 20
                                 ' Blank entries carry only their index, as text.
                                 objAuthenticationServerInfo = New CAuthenticationServerInfo()

@@ -168,7 +168,7 @@ Namespace V31toV53.UserAuth
                             End Select
                         End If
                         'intIndexは次のfor文でrange外でないように制御している
-                        If intIndex < 20 Then
+                        If intIndex <= 20 Then
                             ' Pads with blank entries numbered from intIndex through 20. Example:
                             ' Active Directory with 3 domains gives intIndex 5, so slots 5 to 20
                             ' (16 entries) are added, for 20 in all. With 19 or more domains

@@ -140,7 +140,7 @@ Namespace V31toV54.UserAuth
                         ' through 20. For example, Nds gives one entry plus blanks 2 to 20, 20 in
                         ' all. A non-Server AuthType or an unknown server type leaves startIndex
                         ' at 1, so all 20 entries are blank.
-                        If startIndex < 20 Then
+                        If startIndex <= 20 Then
                             For i = startIndex To 20
                                 SubObject = New DataObjectV54.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 SubObject.Index = i.ToString

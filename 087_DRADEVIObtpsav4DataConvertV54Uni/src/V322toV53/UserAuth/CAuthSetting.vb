@@ -146,9 +146,9 @@ Namespace V322toV53.UserAuth
 
                             End Select
                         End If
-                        ' Placeholders are only added while MaxofIndex is below 20, and each one
+                        ' Placeholders are only added while MaxofIndex is at most 20, and each one
                         ' carries just an Index.
-                        If MaxofIndex < 20 Then
+                        If MaxofIndex <= 20 Then
                             For num = MaxofIndex To 20
                                 Dim obj As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 obj.Index = num.ToString

@@ -155,7 +155,7 @@ Namespace V322toV54.UserAuth
                         End If
 
                         ' 認証サーバ情報
-                        If intTotalCount < 20 Then
+                        If intTotalCount <= 20 Then
 
                             Dim objAuthenticationServerInfo As DataObjectV54.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             ' Blank entries get indexes intTotalCount through 20 inclusive.

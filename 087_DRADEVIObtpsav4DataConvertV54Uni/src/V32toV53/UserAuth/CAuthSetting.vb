@@ -160,8 +160,8 @@ Namespace V32toV53.UserAuth
                         End If
 
                         ' Placeholders carry only an Index. They are added only while
-                        ' indexCountActive is below 20.
-                        If indexCountActive < 20 Then
+                        ' indexCountActive is at most 20.
+                        If indexCountActive <= 20 Then
                             For i = indexCountActive To 20
                                 newServerSetting = New v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 newServerSetting.Index = i.ToString

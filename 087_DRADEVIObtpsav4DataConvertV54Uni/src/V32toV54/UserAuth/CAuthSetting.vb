@@ -137,7 +137,7 @@ Namespace V32toV54.UserAuth
                         End If
 
                         ''残りのサーバ情報を空で作成
-                        If intServerIndex < 20 Then
+                        If intServerIndex <= 20 Then
                             ' Pads with blank entries numbered from intServerIndex to 20
                             ' inclusive. For example, intServerIndex 5 adds 16 entries, "5" to
                             ' "20", giving 1 + 3 + 16 = 20 in all.

@@ -185,7 +185,7 @@ Namespace V34toV53.UserAuth
                         End If
 
                         ' Null値のピックアップリストのレコードを作成する
-                        If (intCnt < 20) Then
+                        If (intCnt <= 20) Then
                             ' Pads with blank records from intCnt through 20 inclusive, each
                             ' carrying only its index. For example, NDS leaves intCnt at 2, so 19
                             ' blanks are added for twenty records in all. Three AD domains give

@@ -158,7 +158,7 @@ Namespace V34toV54.UserAuth
 
             '@V34I‚ÌØİÀŞİ‚»‚Ì‘¼‚É‚ÍA•s«İ‚ª“ü‚Á‚Ä‚¢‚é
             '@’l‚ª‚È‚¢ê‡‚É‚Í–¢“o˜^’l‚ğ¶¬
-            If WorkInfo < 20 Then
+            If WorkInfo <= 20 Then
               For cnt = WorkInfo To 20
                 Dim WorkInfo2 As New DEST.Device.UserAuth.Parameter.CAuthenticationServerInfo
                 WorkInfo2.Index = cnt.ToString

@@ -165,7 +165,7 @@ Public Class CAuthSetting
                     ' entry leaves iIndex at 2, so 19 blanks numbered 2 to 20 are added, 20
                     ' entries in all. With no server entries, iIndex is 1 and the blanks are
                     ' numbered 1 to 20.
-                    If iIndex < 20 Then
+                    If iIndex <= 20 Then
                         For i As Integer = iIndex To 20
                             Dim h As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             h.Index = i.ToString

@@ -193,7 +193,7 @@ Public Class CAuthSetting
                     ' inclusive. For example, Active Directory with 3 sub-domains leaves
                     ' startIndex at 5, so 16 blanks numbered 5 to 20 follow the 4 real entries,
                     ' giving 20.
-                    If startIndex < 20 Then
+                    If startIndex <= 20 Then
                         For index = startIndex To 20
                             Dim oAuthSubSvrInfo As New DataObjectV54.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             oAuthSubSvrInfo.Index = index.ToString()
