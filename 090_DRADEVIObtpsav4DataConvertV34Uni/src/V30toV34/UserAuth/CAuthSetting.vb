@@ -108,7 +108,7 @@ Namespace V30toV34.UserAuth
                         ' Padding indices count the entries added. They do not come from the Index
                         ' values copied from V30 domains. With 19 or more domains, intServerIndex
                         ' reaches 21 and no padding is added.
-                        If intServerIndex < 20 Then
+                        If intServerIndex <= 20 Then
                             For intRow = intServerIndex To 20
                                 '
                                 Dim objV34AuthenticationServerInfo As New DataObjectV34.Device.UserAuth.Parameter.CAuthenticationServerInfo

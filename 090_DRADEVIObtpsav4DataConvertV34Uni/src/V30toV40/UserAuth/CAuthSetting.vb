@@ -115,7 +115,7 @@ Namespace V30toV40.UserAuth
                         End Select
 
                         'Set Information for Authentication Server List
-                        If iIndex < 20 Then
+                        If iIndex <= 20 Then
                             Dim objV40AuthenticationServerInfo As CAuthenticationServerInfo
                             ' Pads the list with placeholder entries that carry only an Index.
                             ' Example: ActiveDirectory with 3 domains gives iIndex 5, so

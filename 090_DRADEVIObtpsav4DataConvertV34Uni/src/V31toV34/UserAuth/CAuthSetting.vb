@@ -103,7 +103,7 @@ Namespace V31toV34.UserAuth
                         ' Blank entries get indexes iCnt through 20 inclusive. For Nds or Ntlm,
                         ' iCnt 2 adds 19 blanks, 20 entries in all. With no server, iCnt 1 adds 20
                         ' blanks. With 19 or more domains iCnt passes 20 and nothing is added.
-                        If iCnt < 20 Then
+                        If iCnt <= 20 Then
                             '値なしの場合はAdd
                             Dim objServerInfo As DataObjectV34.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             '20 項目存在させる

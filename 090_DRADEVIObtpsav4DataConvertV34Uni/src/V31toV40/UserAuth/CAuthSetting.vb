@@ -108,7 +108,7 @@ Namespace V31toV40.UserAuth
                         ' Active Directory with 5 extra domains leaves i = 7, so indexes 7 to 20
                         ' are added (14 blanks), giving 20 entries. With no server entry, indexes
                         ' 1 to 20 are all blank.
-                        If 20 > i Then
+                        If 20 >= i Then
                             For idx = i To 20
                                 objV40AuthenticationServerInfo = New v4.DataObjectV40.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 objV40AuthenticationServerInfo.Index = idx.ToString()

@@ -117,12 +117,12 @@ Namespace V322toV34.UserAuth
                         End If
 
                         '20件になるまで処理する
-                        If intAdminCount < 20 Then
+                        If intAdminCount <= 20 Then
                             ' Pads with blank entries whose Index runs from the counter through 20
                             ' inclusive. Example: Active Directory with 5 domains leaves the
                             ' counter at 7, so Index 7 to 20 is added, 14 entries, for 20 in all;
                             ' with no server entry, Index 1 to 20 is added. No padding is added
-                            ' once the counter reaches 20.
+                            ' once the counter passes 20.
                             For intLoopCnt = intAdminCount To 20
                                 tmpAuthServerInfo_v34 = New DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.Parameter.CAuthenticationServerInfo
 

@@ -114,7 +114,7 @@ Namespace V32toV34.UserAuth
 						' Pads the list so the last entry has Index "20"; intID is the next free
 						' position. With three domains, intID ends at 5, so sixteen empty entries
 						' with Index "5" to "20" are added.
-						If intID < 20 Then
+						If intID <= 20 Then
 							Dim objV3ActiveDirectoryDomainInfo As CAuthenticationServerInfo
 
 							For intloop = intID To 20

@@ -152,7 +152,7 @@ Namespace V32toV40.UserAuth
                         End If
 
                         '足りないインデックス分を設定する
-                        If intDomainCount < 20 Then
+                        If intDomainCount <= 20 Then
                             ' The upper bound is inclusive. For example, a default server plus 3
                             ' domains leaves intDomainCount at 5, so placeholders 5 through 20 are
                             ' added.

@@ -141,7 +141,7 @@ Namespace V40toV34.UserAuth
 
                         ' Pads the list with empty entries up to slot 20. For example, Nds with
                         ' one entry gets blanks with Index "2" through "20", 20 entries in all.
-                        If intCount < 20 Then
+                        If intCount <= 20 Then
                             For index = intCount To 20
                                 obj = New DataObjectV34.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                                 ' The blank's Index is its slot number as text, for example "5".
