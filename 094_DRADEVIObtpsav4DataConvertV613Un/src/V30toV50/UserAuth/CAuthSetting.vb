@@ -204,8 +204,8 @@ Namespace V30toV50.UserAuth
                         ' Blank entries fill indexes entryNo through 20. With no server entry,
                         ' entryNo is 1 and 20 blank entries are added. With the main server and 3
                         ' domain entries, entryNo is 5 and indexes 5 to 20 are added. When entryNo
-                        ' is 20 or more, nothing is added.
-                        If entryNo < 20 Then
+                        ' is over 20, nothing is added.
+                        If entryNo <= 20 Then
                             For i = entryNo To 20
                                 Dim info As New _V50Parameter.CAuthenticationServerInfo
                                 ' Padding entries carry only an index, held as a string, and no

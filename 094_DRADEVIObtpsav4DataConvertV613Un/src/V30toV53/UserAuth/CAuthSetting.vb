@@ -145,7 +145,7 @@ Namespace V30toV53.UserAuth
                         ' Nds adds the primary "1" and then blanks "2" to "20", 20 entries in all.
                         ' ActiveDirectory with 3 domains gives 4 entries and then blanks "5" to
                         ' "20".
-                        If ii2 < 20 Then
+                        If ii2 <= 20 Then
 
                             Dim objASI As CAuthenticationServerInfo
 

@@ -156,7 +156,7 @@ Public Class CAuthSetting
                     ' ActiveDirectory with 3 domains gives intVersion 5, so 16 empty slots (5 to
                     ' 20) follow the 4 real entries. With 19 or more domains intVersion is 21, and
                     ' nothing is added.
-                    If intVersion < 20 Then
+                    If intVersion <= 20 Then
                         For IntFor = intVersion To 20
                             objTmp = New CAuthenticationServerInfo
                             objTmp.Index = IntFor.ToString

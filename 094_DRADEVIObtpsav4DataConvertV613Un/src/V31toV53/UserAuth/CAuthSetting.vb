@@ -164,7 +164,7 @@ Namespace V31toV53.UserAuth
                         ' slots 1 to 20 are added. With Nds or Ntlm, the primary is slot 1 and
                         ' blanks fill 2 to 20. With ActiveDirectory and 5 domains, inAryIndex is
                         ' 7, so blanks fill 7 to 20 (1 + 5 + 14 = 20 entries).
-                        If inAryIndex < 20 Then
+                        If inAryIndex <= 20 Then
                             For inCount = inAryIndex To 20
                                 Dim InfoClass As New DataObject.Parameter.CAuthenticationServerInfo
                                 InfoClass.Index = inCount.ToString

@@ -189,11 +189,11 @@ Namespace V322toV53.UserAuth
                         End If
 
                         '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-                        If intAuthenticationServerInfoIndex < 20 Then
+                        If intAuthenticationServerInfoIndex <= 20 Then
 
                             ' Pads with empty entries numbered from the counter through 20
                             ' inclusive. Example: NDS leaves the counter at 2, so slots 2 to 20
-                            ' are added, 20 entries in all. A counter of 20 or more adds nothing.
+                            ' are added, 20 entries in all. A counter over 20 adds nothing.
                             Dim objAuthenticationServerInfo As CAuthenticationServerInfo = Nothing
 
                             For intIndex = intAuthenticationServerInfoIndex To 20

@@ -158,7 +158,7 @@ Namespace V322toV613.UserAuth
                         End If
 
                         ''----Add settings that doesnt exist on the 3.2.2 Source Object to 20 settings
-                        If intAuthenticationServerInfoListCount < 20 Then
+                        If intAuthenticationServerInfoListCount <= 20 Then
                             ' The upper bound 20 is inclusive. Example: a counter of 2 adds Index
                             ' 2 to 20, which is 19 blank entries and 20 in all; a counter of 1
                             ' adds all 20.

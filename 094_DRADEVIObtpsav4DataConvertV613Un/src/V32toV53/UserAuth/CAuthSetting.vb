@@ -154,7 +154,7 @@ Namespace V32toV53.UserAuth
                         ' example, an Active Directory primary plus 3 domains gives a count of 5,
                         ' and the blanks are "5" to "20", 20 entries in all. Padding entries do
                         ' not pass through SetEditFlag and keep their initial EditFlag.
-                        If ActiveDirectoryDomainInfoListCount < 20 Then
+                        If ActiveDirectoryDomainInfoListCount <= 20 Then
                             For i = ActiveDirectoryDomainInfoListCount To 20
                                 objAuthenticationServerInfo = New v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 objAuthenticationServerInfo.Index = i.ToString

@@ -147,7 +147,7 @@ Namespace V32toV613.UserAuth
                         ' Blank entries carry only their Index. Example: Ntlm adds entry 1, and
                         ' blanks 2 to 20 bring the list to 20 entries. ActiveDirectory with 3
                         ' domains gives 4 entries, followed by blanks 5 to 20.
-                        If (intServerCnt < 20) Then
+                        If (intServerCnt <= 20) Then
                             For intCnt = intServerCnt To 20
                                 Dim obj As New DataObjectV613.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 obj.Index = intCnt.ToString

@@ -168,7 +168,7 @@ Public Class CAuthSetting
                     End If
                     ' Padding adds slots intIndex through 20 inclusive. For Nds or Ntlm, intIndex
                     ' is 2, so entries "2" to "20" are added, 19 in all, for 20 entries in total.
-                    If intIndex < 20 Then
+                    If intIndex <= 20 Then
                         For intCnt1 = intIndex To 20
                             Dim objAuthenticationServerInfo As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             objAuthenticationServerInfo.Index = intCnt1.ToString

@@ -160,7 +160,7 @@ Namespace V34toV613.UserAuth
                             End Select
                         End If
                         ' サーバーエントリを残り個数分設定
-                        If iIndex < 20 Then
+                        If iIndex <= 20 Then
                             Dim oAuthenticationServerInfo As DataObjectV613.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             For ind = iIndex To 20
                                 oAuthenticationServerInfo = New DataObjectV613.Device.UserAuth.Parameter.CAuthenticationServerInfo

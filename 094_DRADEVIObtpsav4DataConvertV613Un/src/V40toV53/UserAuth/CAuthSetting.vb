@@ -139,7 +139,7 @@ Namespace V40toV53.UserAuth
                         ' With no server, the blanks are "1" to "20". With Active Directory and 3
                         ' domains, idx is 5 and the blanks are "5" to "20", giving 20 entries in
                         ' all.
-                        If idx < 20 Then
+                        If idx <= 20 Then
                             For intCnt = idx To 20
                                 Dim objAuthenticationServerInfo As New CAuthenticationServerInfo
                                 objAuthenticationServerInfo.Index = intCnt.ToString()

@@ -154,7 +154,7 @@ Public Class CAuthSetting
                                 startIndex = 2
                         End Select
                     End If
-                    If startIndex < 20 Then
+                    If startIndex <= 20 Then
                         ' Blank entries carry only an Index, running from the first free slot
                         ' through 20 inclusive.
                         For i = startIndex To 20
