@@ -322,7 +322,7 @@ Namespace V322toV53.UserAuth
                         ' intIndex2 up to 20. With no server entry, that is indices 1 to 20. With
                         ' an Active Directory primary and three domains, intIndex2 is 5, so
                         ' placeholders 5 to 20 are added, 20 entries in all.
-                        If intIndex2 < 20 Then
+                        If intIndex2 <= 20 Then
                             For intIndex = intIndex2 To 20
                                 objWork = New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 objWork.Index = intIndex.ToString

@@ -188,11 +188,11 @@ Public Class CAuthSetting
                         End Select
                     End If
 
-                    ' Padding runs only while intServerIndex is below 20, and covers
+                    ' Padding runs only while intServerIndex is at most 20, and covers
                     ' intServerIndex through 20 inclusive. Example: ActiveDirectory with 3 domains
                     ' gives 4 entries and intServerIndex 5, so blanks 5 to 20 (16 entries) bring
                     ' the list to 20.
-                    If intServerIndex < 20 Then
+                    If intServerIndex <= 20 Then
                         For index As Integer = intServerIndex To 20
                             Dim AuthenticationServerInfo As New CAuthenticationServerInfo
                             AuthenticationServerInfo.Index = index.ToString

@@ -150,8 +150,8 @@ Namespace V30toV53.UserAuth
                         End If
                         ' j is the next free index. For example, one primary entry and three
                         ' domains leave j at 5, so fillers 5 to 20 are added and the list holds 20
-                        ' entries. When j is 20 or more, no filler is added.
-                        If (j < 20) Then
+                        ' entries. When j is over 20, no filler is added.
+                        If (j <= 20) Then
                             For i = j To 20
                                 ' A filler only has its Index set; all other fields keep their
                                 ' constructor values.

@@ -129,9 +129,9 @@ Public Class CAuthSetting
                     Else
                     End If
                     ' Pads the list with blank entries numbered nIndex through 20, and only while
-                    ' nIndex is below 20. With NDS, nIndex is 2, so 19 blanks numbered 2–20 give
+                    ' nIndex is at most 20. With NDS, nIndex is 2, so 19 blanks numbered 2–20 give
                     ' 20 entries. With no server, 20 blanks numbered 1–20 are added.
-                    If nIndex < 20 Then
+                    If nIndex <= 20 Then
                         For index = nIndex To 20
                             Dim objServerInfo As DataObjectV60.Device.UserAuth.Parameter.CAuthenticationServerInfo = New DataObjectV60.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             objServerInfo.Index = index.ToString()

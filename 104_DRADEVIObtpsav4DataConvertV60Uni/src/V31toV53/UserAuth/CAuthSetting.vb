@@ -182,7 +182,7 @@ Public Class CAuthSetting
                     ' For example, ActiveDirectory with 5 domains leaves item at 7, so entries 7
                     ' to 20 are added: 1 + 5 + 14 = 20. When no server entry was added, item is 1
                     ' and all 20 entries are blanks.
-                    If item < 20 Then
+                    If item <= 20 Then
                         For index = item To 20
                             ' Blank entries carry only an Index. They do not go through
                             ' SetEditFlag, so their EditFlag keeps the constructor's value.

@@ -156,8 +156,8 @@ Namespace V31toV60.UserAuth
                         End If
                         ' Example: Active Directory with 3 domains gives iCount 5, so padding
                         ' entries with Index 5 to 20 are added. That makes 1 + 3 + 16 = 20 entries
-                        ' in all. Padding runs only while iCount is below 20.
-                        If (iCount < 20) Then
+                        ' in all. Padding runs only while iCount is at most 20.
+                        If (iCount <= 20) Then
                             For nLoop = iCount To 20
                                 objAuthServer = New v4.DataObjectV60.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 ' Padding entries carry only an Index. All other fields stay at

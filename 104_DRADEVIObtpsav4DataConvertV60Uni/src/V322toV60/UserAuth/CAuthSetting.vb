@@ -153,8 +153,8 @@ Namespace V322toV60.UserAuth
                         ' inclusive. Example: Nds leaves ServerCount = 2, so 19 blanks are added
                         ' for 20 entries in all. Without server authentication it stays 1, and all
                         ' 20 entries are blanks indexed 1 to 20. Nothing is added once ServerCount
-                        ' reaches 20.
-                        If ServerCount < 20 Then
+                        ' passes 20.
+                        If ServerCount <= 20 Then
                             For i = ServerCount To 20
                                 Dim AuthInfoServerInfoList As New DataObjectV60.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                                 AuthInfoServerInfoList.Index = i.ToString

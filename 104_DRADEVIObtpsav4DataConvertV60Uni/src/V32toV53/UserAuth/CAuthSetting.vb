@@ -191,8 +191,8 @@ Namespace V32toV53.UserAuth
                         ' Blank slots take Index intIndex through 20 inclusive. Nds or Ntlm gives
                         ' intIndex 2 and 19 blanks, making 20 entries. No server gives 20 blanks,
                         ' "1" to "20". ActiveDirectory with 3 domains gives intIndex 5 and 16
-                        ' blanks. From intIndex 20 upward nothing is added.
-                        If intIndex < 20 Then
+                        ' blanks. From intIndex 21 upward nothing is added.
+                        If intIndex <= 20 Then
 
                             For i = intIndex To 20
 

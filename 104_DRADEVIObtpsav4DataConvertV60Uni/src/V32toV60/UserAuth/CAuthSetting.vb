@@ -149,7 +149,7 @@ Namespace V32toV60.UserAuth
                         ' Server mode 20 entries numbered 1 to 20 are added. An unknown server
                         ' type in Server mode also leaves nextIndex at 1, and DefaultServer is not
                         ' set.
-                        If nextIndex < 20 Then
+                        If nextIndex <= 20 Then
                             Dim emptyServer As v4.DataObjectV60.Device.UserAuth.Parameter.CAuthenticationServerInfo = Nothing
                             For cnt = nextIndex To 20
                                 emptyServer = New v4.DataObjectV60.Device.UserAuth.Parameter.CAuthenticationServerInfo()

@@ -151,7 +151,7 @@ Public Class CAuthSetting
                     ' adds slot 1, count becomes 2, and indices 2 to 20 add 19 blanks for 20
                     ' entries in all. With 3 domains under Active Directory, count is 5 and the
                     ' blanks get indices 5 to 20.
-                    If count < 20 Then
+                    If count <= 20 Then
                         For i = count To 20
                             Dim obj As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 

@@ -168,7 +168,7 @@ Namespace V34toV60.UserAuth
                             End Select
                         End If
 
-                        If nReturn < 20 Then
+                        If nReturn <= 20 Then
                             For nIndex = nReturn To 20
                                 objAuthInfo = New CAuthenticationServerInfoV60
                                 objAuthInfo.Index = nIndex.ToString

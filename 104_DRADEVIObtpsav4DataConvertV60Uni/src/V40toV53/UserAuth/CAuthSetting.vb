@@ -155,7 +155,7 @@ Namespace V40toV53.UserAuth
                         ' Pads the list with empty entries numbered from wIndex through 20
                         ' inclusive. With only slot 1 filled (wIndex 2) it adds 19 placeholders
                         ' indexed "2" to "20", and with nothing filled (wIndex 1) it adds 20.
-                        If wIndex < 20 Then
+                        If wIndex <= 20 Then
                             For index = wIndex To 20
                                 Dim wAuthenticationServerInfo As New V53.Device.UserAuth.Parameter. _
                                                                             CAuthenticationServerInfo()

@@ -172,8 +172,8 @@ Namespace V40toV60.UserAuth
                         ' Placeholders carry only an Index, from lngNextIndex through 20
                         ' inclusive. Example: Nds gives lngNextIndex 2, so Indexes 2 to 20 are
                         ' added, 19 entries and 20 in all. Three AD domains give 5, which adds 5
-                        ' to 20. A value of 20 or more adds nothing.
-                        If lngNextIndex < 20 Then
+                        ' to 20. A value over 20 adds nothing.
+                        If lngNextIndex <= 20 Then
                             For i = lngNextIndex To 20
                                 objLastAuthenticatonServerInfo = New DataObjectV60.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 objLastAuthenticatonServerInfo.Index = i.ToString()
