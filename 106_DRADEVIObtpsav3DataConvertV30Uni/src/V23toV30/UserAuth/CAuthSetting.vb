@@ -125,7 +125,7 @@ Public Class CAuthSetting
                     End If
 
                     '残りを20件目までEmptyで埋める
-                    If intServerNum < 20 Then
+                    If intServerNum <= 20 Then
                         For inti As Integer = intServerNum To 20
                             ' Padding entries get only an Index. Every other field keeps its
                             ' constructor default, and SetEditFlag is not applied to them.
