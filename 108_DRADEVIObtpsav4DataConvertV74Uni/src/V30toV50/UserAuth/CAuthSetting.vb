@@ -167,7 +167,7 @@ Public Class CAuthSetting
                     ' Example: ActiveDirectory with 3 domains adds 4 entries and leaves cnt = 5.
                     ' Padding then adds indices 5 to 20, which is 16 blanks, for 20 in total. An
                     ' unrecognised ServerType under "Server" adds nothing, so 20 blanks follow.
-                    If cnt < 20 Then
+                    If cnt <= 20 Then
                         For iIndex As Integer = cnt To 20
                             authenticationServerInfo = New v4.DataObjectV50.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             authenticationServerInfo.Index = iIndex.ToString()

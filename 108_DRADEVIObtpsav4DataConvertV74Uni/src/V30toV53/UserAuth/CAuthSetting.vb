@@ -136,7 +136,7 @@ Namespace V30toV53.UserAuth
 						' example, ActiveDirectory with 3 domains leaves idx4 at 5, so entries "5"
 						' to "20" follow, 20 entries in all. Nds or Ntlm adds "2" to "20", and no
 						' server adds "1" to "20".
-						If idx4 < 20 Then
+						If idx4 <= 20 Then
 							For idx = idx4 To 20
 								' Padding entries do not pass through SetEditFlag, so their flag
 								' stays as constructed.

@@ -159,7 +159,7 @@ Namespace V30toV74.UserAuth
 
                         End If
 
-                        If iCanDirectoryIndex < 20 Then
+                        If iCanDirectoryIndex <= 20 Then
                             Dim objEntry As CAuthenticationServerInfo
                             ' Blank entries carry only their index, as a string. The upper bound
                             ' is inclusive, so index 20 is created.

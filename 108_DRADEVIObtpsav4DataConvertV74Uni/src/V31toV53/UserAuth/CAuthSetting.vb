@@ -154,7 +154,7 @@ Namespace V31toV53.UserAuth
                             End Select
                         End If
 
-                        If intCount < 20 Then
+                        If intCount <= 20 Then
 
                             ' Padding entries have only Index set. Every other field keeps the
                             ' default of a new CAuthenticationServerInfo.

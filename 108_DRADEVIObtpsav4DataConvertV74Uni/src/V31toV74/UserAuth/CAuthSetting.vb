@@ -145,7 +145,7 @@ Namespace V31toV74.UserAuth
                         ' For example, ActiveDirectory with 3 domains gives j = 5, so 16
                         ' placeholders (5 to 20) follow the 4 real entries for 20 in all. With 19
                         ' or more domains, j is above 20 and nothing is added.
-                        If j < 20 Then
+                        If j <= 20 Then
                             For i = j To 20
                                 Dim objCAuthenticationServerInfo As New DataObjectV74.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 objCAuthenticationServerInfo.Index = i.ToString

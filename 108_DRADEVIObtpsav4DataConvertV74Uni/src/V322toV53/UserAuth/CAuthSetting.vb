@@ -158,7 +158,7 @@ Public Class CAuthSetting
 
                     '空データの埋め
                     Dim cntServerList As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo = Nothing
-                    If intIndCnt < 20 Then
+                    If intIndCnt <= 20 Then
 
                         ' Blank entries carry only an Index. Every other field keeps its
                         ' constructor default.

@@ -132,7 +132,7 @@ Namespace V322toV74.UserAuth
                         ' ActiveDirectory server with 3 domains gives setcount 5 and adds indexes
                         ' 5 to 20, which is 16 entries and 20 in total. With no server entry, the
                         ' list gets blank entries 1 to 20.
-                        If setcount < 20 Then
+                        If setcount <= 20 Then
                             For count = setcount To 20
                                 Dim authenticationServerInfo As New DataObjectV74.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 ' Index is stored as text, so 5 becomes "5".

@@ -153,7 +153,7 @@ Namespace V32toV53.UserAuth
                         End If
 
                         '空白部分の追加
-                        If i_AuthIndex < 20 Then
+                        If i_AuthIndex <= 20 Then
                             For i = i_AuthIndex To 20
                                 ' Declared with New inside the loop, so each pass adds a distinct
                                 ' object.

@@ -149,8 +149,8 @@ Public Class CAuthSetting
                     ' Placeholders fill the slots from intServerIndex through 20 inclusive, each
                     ' carrying only its slot number. Example: Ntlm leaves intServerIndex at 2, so
                     ' slots 2 to 20 are added and the list holds 20. Nothing is added once
-                    ' intServerIndex reaches 20.
-                    If intServerIndex < 20 Then
+                    ' intServerIndex passes 20.
+                    If intServerIndex <= 20 Then
                         For intActServerIndex = intServerIndex To 20
                             objInfo = New DataObjectV74.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             objInfo.Index = intActServerIndex.ToString()

@@ -145,9 +145,9 @@ Namespace V34toV53.UserAuth
                         ' Pads with empty entries numbered from intServerCount to 20 inclusive.
                         ' Example: ActiveDirectory with 3 domains leaves the count at 5, adding
                         ' slots 5 to 20 (16 entries, 20 in all). Nds adds 2 to 20. Padding runs
-                        ' only while the count is below 20, so with 18 domains (count 20) nothing
+                        ' only while the count is at most 20, so with 18 domains (count 20) only slot 20
                         ' is added.
-                        If intServerCount < 20 Then
+                        If intServerCount <= 20 Then
                             For intLoop = intServerCount To 20
                                 Dim objAuthenticationServer As New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 objAuthenticationServer.Index = intLoop.ToString()

@@ -135,7 +135,7 @@ Namespace V34toV74.UserAuth
                         ' Pads with empty entries numbered intIndex through 20. Example: intIndex
                         ' 2 adds "2" to "20", 19 entries, giving 20 in total with the server
                         ' entry.
-                        If intIndex < 20 Then
+                        If intIndex <= 20 Then
                             For ii = intIndex To 20
                                 Dim tmpAuthenticationServerInfo As New DataObjectV74.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                                 tmpAuthenticationServerInfo.Index = ii.ToString()

@@ -161,7 +161,7 @@ Namespace V40toV53.UserAuth
                         ' With three domain entries under ActiveDirectory, i32UserIndex is 5 and
                         ' entries 5 to 20 are added, giving 20 in total. Without Server
                         ' authentication, entries 1 to 20 are all blank.
-                        If i32UserIndex < 20 Then
+                        If i32UserIndex <= 20 Then
                             For i = i32UserIndex To 20
                                 Dim objTmp As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 objTmp.Index = i.ToString     '設定

@@ -146,7 +146,7 @@ Public Class CAuthSetting
                     ' ActiveDirectory with 3 domains gives icnt = 5, so 1 primary, 3 domain and 16
                     ' blank entries (indexes 5 to 20), 20 in all. Ntlm gives entry 1 plus blanks 2
                     ' to 20.
-                    If icnt < 20 Then
+                    If icnt <= 20 Then
                         For iCount = icnt To 20
                             Dim objAuthenticationServerInfo As New v74.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             objAuthenticationServerInfo.Index = iCount.ToString
