@@ -144,7 +144,7 @@ Namespace V30toV50.UserAuth
                         ' Pads with blank entries that carry only an index, so the list reaches
                         ' index 20. When 19 or more domains were added, intAdCount is 21 and
                         ' nothing is padded.
-                        If intAdCount < 20 Then
+                        If intAdCount <= 20 Then
                             For i As Integer = intAdCount To 20
                                 Dim adDomainList As New v4.DataObjectV50.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 adDomainList.Index = i.ToString

@@ -169,7 +169,7 @@ Namespace V30toV53.UserAuth
                         End If
 
                         'Ver.4.0 Eng～項目が存在しない場合には空を設定
-                        If intIndex < 20 Then
+                        If intIndex <= 20 Then
                             ' Padding entries carry only their Index. They do not pass through
                             ' SetEditFlag, so their edit flag stays as constructed.
                             For i = intIndex To 20

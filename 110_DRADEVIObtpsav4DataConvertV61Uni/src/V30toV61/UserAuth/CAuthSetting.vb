@@ -194,7 +194,7 @@ Namespace V30toV61.UserAuth
                             End Select
                         End If
                         '既存情報の補完
-                        If (nCount < 20) Then
+                        If (nCount <= 20) Then
                             ' Pads the list with blank entries up to index 20. Nds leaves nCount
                             ' at 2, so indexes 2 to 20 add 19 blanks, 20 entries in all.
                             ' ActiveDirectory with 3 domains leaves nCount at 5, so 16 blanks are

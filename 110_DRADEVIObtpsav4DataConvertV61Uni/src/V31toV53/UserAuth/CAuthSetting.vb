@@ -142,10 +142,10 @@ Namespace V31toV53.UserAuth
 
                         ' Pads from i up to index 20. Example: with 3 domains, entries 1 to 4 are
                         ' filled, i is 5, and blanks 5 to 20 are added, for twenty in total. When
-                        ' i is 20 or more (19 domains give i = 21), nothing is added. Blank
+                        ' i is over 20 (19 domains give i = 21), nothing is added. Blank
                         ' entries do not pass through SetEditFlag and keep the constructor's
                         ' EditFlag.
-                        If (i < 20) Then
+                        If (i <= 20) Then
                             Dim objAuthenticationServerInfo As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
                             For intIndex = i To 20

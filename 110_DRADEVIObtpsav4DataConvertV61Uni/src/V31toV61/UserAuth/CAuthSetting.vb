@@ -122,7 +122,7 @@ Namespace V31toV61.UserAuth
                                 startCount = 2
                             End If
                         End If
-                        If (startCount < 20) Then
+                        If (startCount <= 20) Then
                             Dim authserInfo As v4.DataObjectV61.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             ' Blank entries carry only an Index, numbered as text up to 20.
                             For addcount = startCount To 20

@@ -145,7 +145,7 @@ Namespace V322toV53.UserAuth
                         ' index 2, so 19 blanks with Index "2" to "20" follow the one real entry.
                         ' Active Directory with 3 domains reaches 5 and adds 16 blanks, "5" to
                         ' "20".
-                        If AuthenticationServerIndex < 20 Then
+                        If AuthenticationServerIndex <= 20 Then
                             For iLoop1 = AuthenticationServerIndex To 20
                                 ConstDefault = New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 ConstDefault.Index = iLoop1.ToString

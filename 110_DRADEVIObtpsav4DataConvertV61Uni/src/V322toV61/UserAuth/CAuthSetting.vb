@@ -201,7 +201,7 @@ Public Class CAuthSetting
                     End If
 
                     '未設定の部分は初期化情報を設定
-                    If intDebCnt < 20 Then
+                    If intDebCnt <= 20 Then
 
                         ' Pads with placeholders from the counter up to 20 inclusive. For example,
                         ' 5 domains leave the counter at 7, so slots 7 to 20 are added, making 20

@@ -161,9 +161,9 @@ Namespace V32toV53.UserAuth
 
                         ' Fills the remaining slots with empty entries whose Index runs from
                         ' intPosition to 20 inclusive. Example: intPosition 2 adds 19 blank
-                        ' entries indexed 2 to 20. Padding runs only while intPosition is below
+                        ' entries indexed 2 to 20. Padding runs only while intPosition is at most
                         ' 20.
-                        If intPosition < 20 Then
+                        If intPosition <= 20 Then
                             For fila = intPosition To 20
                                 objServer = New CAuthenticationServerInfo
                                 objServer.Index = fila.ToString

@@ -147,7 +147,7 @@ Namespace V32toV61.UserAuth
                         ' Fills the remaining slots with empty entries numbered intServerSeq to
                         ' 20. For example, with NDS intServerSeq is 2, so entries 2 to 20 are
                         ' added, 20 in total. With no server, entries 1 to 20 are added.
-                        If intServerSeq < 20 Then
+                        If intServerSeq <= 20 Then
                             For i = intServerSeq To 20
                                 objServerInfo = New DRADEVIO.bt.psa.v4.DataObjectV61.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 objServerInfo.Index = i.ToString

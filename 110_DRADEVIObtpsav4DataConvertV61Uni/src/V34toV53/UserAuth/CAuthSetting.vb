@@ -163,10 +163,10 @@ Namespace V34toV53.UserAuth
                         End If
                         ' ループ対応
                         '※<InternalAuth>で足された分のSERVER_INDEX属性は"1"
-                        If idxCount < 20 Then
+                        If idxCount <= 20 Then
                             ' Pads with empty entries numbered idxCount through 20. Example:
                             ' idxCount 5 adds 16 blanks (5 to 20), 20 entries in all; with no real
-                            ' entries, slots 1 to 20 are all blank. From idxCount 20 up, nothing
+                            ' entries, slots 1 to 20 are all blank. From idxCount 21 up, nothing
                             ' is added.
                             For idx = idxCount To 20
                                 objAuthenticationServerInfo = New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo

@@ -153,7 +153,7 @@ Namespace V34toV61.UserAuth
                         ' nCnt is the next slot to fill, and placeholders run from nCnt to 20 and
                         ' carry only an Index. With 5 domains, slots 7 to 20 add 14 placeholders,
                         ' for 20 entries in all. For Nds or Ntlm, slots 2 to 20 add 19.
-                        If (nCnt < 20) Then
+                        If (nCnt <= 20) Then
                             For i As Integer = nCnt To 20 Step 1
                                 Dim ProperAuth As New DataObjectV61.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 ProperAuth.Index = i.ToString

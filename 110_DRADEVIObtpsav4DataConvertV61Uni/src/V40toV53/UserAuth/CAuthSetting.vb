@@ -141,7 +141,7 @@ Public Class CAuthSetting
                         End If
                     End If
 
-                    If index < 20 Then
+                    If index <= 20 Then
                         ' The upper bound is inclusive. Example: with 3 domains, index ends at 5,
                         ' and empty entries numbered 5 to 20 are appended.
                         For i = index To 20

@@ -126,7 +126,7 @@ Namespace V40toV61.UserAuth
                         End If
 
                         '旧形式からの新構造でのAuthentication Serer Infoを初期化する
-                        If intServerIndex < 20 Then
+                        If intServerIndex <= 20 Then
                             ' Pads with empty entries whose Index is the slot number as text. For
                             ' example, intServerIndex 2 adds slots "2" to "20", which is 19
                             ' entries, for 20 in all.
