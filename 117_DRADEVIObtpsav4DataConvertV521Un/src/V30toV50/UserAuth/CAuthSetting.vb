@@ -178,7 +178,7 @@ Namespace V30toV50.UserAuth
                             End Select
                         End If
                         ' Noを埋める必要がある場合の対処
-                        If intIndex < 20 Then
+                        If intIndex <= 20 Then
                             ' Fills the remaining slots up to 20 inclusive. For example, Active
                             ' Directory with 5 domains gives entry 1 plus 5 domain entries,
                             ' leaving intIndex at 7; blanks 7 to 20 then make 20 entries in all.

@@ -173,12 +173,12 @@ Namespace V30toV521.UserAuth
                         '----------------------------------
                         ' Set empty items up to index 20
                         '----------------------------------
-                        If nUserIndex < 20 Then
+                        If nUserIndex <= 20 Then
                             ' Padding adds entries from nUserIndex to 20 inclusive, with Index set
                             ' to that number and all other fields left at their defaults. Nds or
                             ' Ntlm adds 19 (indexes 2-20), three AD domains add 16 (5-20), and no
-                            ' server entry adds 20. With 18 or more AD domains, nUserIndex reaches
-                            ' 20 or more and nothing is added.
+                            ' server entry adds 20. With 19 or more AD domains, nUserIndex passes
+                            ' 20 and nothing is added.
                             For nIndex = nUserIndex To 20
                                 Dim oAuthenticationServerInfo As New CAuthenticationServerInfo
                                 oAuthenticationServerInfo.Index = nIndex.ToString()

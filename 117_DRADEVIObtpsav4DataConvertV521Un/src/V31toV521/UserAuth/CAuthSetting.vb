@@ -186,7 +186,7 @@ Namespace V31toV521.UserAuth
                         End If
 
                         'If the number of item is less than the maximum, isert dummy until the maximum.
-                        If intAuthenticationServerInfoListIndex < 20 Then
+                        If intAuthenticationServerInfoListIndex <= 20 Then
                             ' Dummies fill from the counter up to 20 inclusive. For example, AD
                             ' with 5 domains gives counter 7, so dummies 7 to 20 are added (14
                             ' entries), for 1 + 5 + 14 = 20 in total. NDS or NTLM gives counter 2,

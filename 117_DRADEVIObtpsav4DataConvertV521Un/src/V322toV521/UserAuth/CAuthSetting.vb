@@ -154,7 +154,7 @@ Namespace V322toV521.UserAuth
                                         iCount = 2
                                 End Select
                         End Select
-                        If iCount < 20 Then
+                        If iCount <= 20 Then
                             For i = iCount To 20
                                 ' Placeholders carry only Index. They skip SetEditFlag, so their
                                 ' edit flag stays at the constructor's value.

@@ -136,7 +136,7 @@ Public Class CAuthSetting
                     ' Pads with blank entries numbered intIndex through 20. For example, Nds or
                     ' Ntlm leaves intIndex at 2, giving blanks 2 to 20 (19 entries) plus slot 1. A
                     ' non-server type leaves intIndex at 1, giving blanks 1 to 20.
-                    If intIndex < 20 Then
+                    If intIndex <= 20 Then
                         For intCount = intIndex To 20
                             objServerInfo = New DRADEVIO.bt.psa.v4.DataObjectV521.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             objServerInfo.Index = intCount.ToString()

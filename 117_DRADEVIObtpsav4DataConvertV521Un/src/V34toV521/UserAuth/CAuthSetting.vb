@@ -156,7 +156,7 @@ Namespace V34toV521.UserAuth
                         End If
 
                         'ドメイン数が最大に達していない場合は、残数分の空情報を設定する
-                        If iLoopCounter < 20 Then
+                        If iLoopCounter <= 20 Then
                             ' Both bounds are inclusive, so padding runs up to and including 20.
                             ' Blank entries carry only their Index as text.
                             For index As Integer = iLoopCounter To 20

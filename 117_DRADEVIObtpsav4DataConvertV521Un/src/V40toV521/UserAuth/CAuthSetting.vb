@@ -169,7 +169,7 @@ Public Class CAuthSetting
                     ' example, 3 domains leave the counter at 5 and add indexes 5 to 20, 20
                     ' entries in all. With no server entry the counter is 1 and 20 blanks are
                     ' added.
-                    If intAuthenticationServerInfoListIndex < 20 Then
+                    If intAuthenticationServerInfoListIndex <= 20 Then
                         For intIndex = intAuthenticationServerInfoListIndex To 20
                             objAuthenticationServerInfo = New DataObjectV521.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             objAuthenticationServerInfo.Index = intIndex.ToString
