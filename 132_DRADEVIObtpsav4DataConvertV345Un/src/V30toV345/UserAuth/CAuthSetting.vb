@@ -167,8 +167,8 @@ Namespace V30toV345.UserAuth
                         ' Pads the server list with empty entries whose Index runs from
                         ' authenticationServeInfoIndex to 20. Example: three AD domains leave the
                         ' index at 5, so 16 entries "5" to "20" are added, and non-Server auth
-                        ' adds "1" to "20". Nothing is padded once the index has reached 20.
-                        If (authenticationServeInfoIndex < 20) Then
+                        ' adds "1" to "20". Nothing is padded once the index has passed 20.
+                        If (authenticationServeInfoIndex <= 20) Then
                             For i As Integer = authenticationServeInfoIndex To 20
                                 Dim objV345AuthenticationServerInfo As New DataObjectV345.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 objV345AuthenticationServerInfo.Index = i.ToString

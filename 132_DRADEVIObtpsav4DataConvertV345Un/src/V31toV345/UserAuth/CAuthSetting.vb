@@ -131,7 +131,7 @@ Namespace V31toV345.UserAuth
                         ' Blank entries fill the indices from iNum up to 20. Example:
                         ' ActiveDirectory with 3 domains gives iNum 5, so blanks 5 to 20 are
                         ' added, 20 entries in all. Nds or Ntlm adds blanks 2 to 20.
-                        If iNum < 20 Then
+                        If iNum <= 20 Then
                             For iLoopCnt = iNum To 20
 
                                 Dim objV40ServerInfo As New DataObjectV345.Device.UserAuth.Parameter.CAuthenticationServerInfo

@@ -108,7 +108,7 @@ Public Class CAuthSetting
                     ' example, Active Directory with 3 extra domains ends at serverCount 5 and
                     ' adds slots 5 to 20 (16 entries), 20 in all. NDS or NTLM starts at 2 and adds
                     ' 19.
-                    If serverCount < 20 Then
+                    If serverCount <= 20 Then
                         For Count = serverCount To 20
                             Dim dataTmp As New DataObjectV345.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             ' Blank slots carry only their position as Index. Filled entries take

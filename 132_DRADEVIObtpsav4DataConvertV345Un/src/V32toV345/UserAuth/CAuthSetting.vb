@@ -103,7 +103,7 @@ Public Class CAuthSetting
                     End Select
 
                     '空情報追加
-                    If (intServerSettingSetted < 20) Then
+                    If (intServerSettingSetted <= 20) Then
                         ' Pads with blank entries numbered from the counter through 20. Example:
                         ' Nds gives entry 1 plus blanks 2 to 20. Active Directory with 3 domains
                         ' leaves the counter at 5 and adds blanks 5 to 20.

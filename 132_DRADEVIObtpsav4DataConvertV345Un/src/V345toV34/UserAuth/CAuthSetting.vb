@@ -119,7 +119,7 @@ Namespace V345toV34.UserAuth
 						' Example: one Nds entry sets intWorkCnt to 2, so 19 blanks are added for
 						' 20 in total. With 3 domains under ActiveDirectory, intWorkCnt is 5, and
 						' blanks 5 to 20 follow.
-						If intWorkCnt < 20 Then
+						If intWorkCnt <= 20 Then
 							For intCnt = intWorkCnt To 20
 								authenticationServerInfo = New DataObjectV34.Device.UserAuth.Parameter.CAuthenticationServerInfo()
 								authenticationServerInfo.Index = intCnt.ToString()

@@ -126,7 +126,7 @@ Public Class CAuthSetting
                     ' entry plus 3 domains leaves iCount at 5, so indexes 5 to 20 are added and
                     ' the list holds 20 entries. An unknown server type adds no entry before this
                     ' point, so all 20 entries are placeholders.
-                    If iCount < 20 Then
+                    If iCount <= 20 Then
                         For i = iCount To 20
                             Dim objTmp As New DataObjectV345.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             objTmp.Index = i.ToString
