@@ -146,8 +146,8 @@ Namespace V30toV50.UserAuth
                         End If
                         ' Pads with empty entries numbered j to 20. Example: ActiveDirectory with
                         ' 3 domains gives j = 5, so entries 5 to 20 are added, 20 entries in all.
-                        ' No padding runs once j reaches 20.
-                        If j < 20 Then
+                        ' No padding runs once j passes 20.
+                        If j <= 20 Then
                             For i = j To 20
                                 Dim objAuthenticationServerInfo As New DataObjectV50.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 ' Placeholder entries carry only their Index.

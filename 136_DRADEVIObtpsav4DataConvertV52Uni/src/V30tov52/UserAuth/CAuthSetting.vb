@@ -155,7 +155,7 @@ Namespace V30tov52.UserAuth
                             End If
 
                         End If
-                        If idx < 20 Then
+                        If idx <= 20 Then
                             For i As Integer = idx To 20
                                 Dim authenticationServerInfo As New DRADEVIO.bt.psa.v4.DataObjectV52.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                                 ' Padding entries carry only their index, as text.

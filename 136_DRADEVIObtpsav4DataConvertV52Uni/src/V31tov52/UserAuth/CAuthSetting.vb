@@ -168,10 +168,10 @@ Public Class CAuthSetting
                     Dim authsvrinfo As DestCAuthenticationServerInfo
                     ' Pads the list with blank entries numbered kjCnt through 20 inclusive. For
                     ' example, Active Directory with 3 domains leaves kjCnt at 5, so 16 blanks are
-                    ' added for 20 entries in all. With exactly 18 domains kjCnt reaches 20, the
-                    ' test fails and no blank is added, giving 19 entries. With 19 or more domains
+                    ' added for 20 entries in all. With exactly 18 domains kjCnt reaches 20 and
+                    ' blank 20 is added, giving 20 entries. With 19 or more domains
                     ' kjCnt is 21 and the list already holds 20.
-                    If kjCnt < 20 Then
+                    If kjCnt <= 20 Then
                         For iCnt = kjCnt To 20
                             ' Blank entries do not pass through SetEditFlag, so their EditFlag
                             ' stays at the constructor default.

@@ -155,7 +155,7 @@ Public Class CAuthSetting
 
                     ' Pads with blank entries numbered intIndex through 20. Example: intIndex 7
                     ' adds 14 blanks, so 6 + 14 = 20 entries in all.
-                    If intIndex < 20 Then
+                    If intIndex <= 20 Then
                         For i = intIndex To 20
                             Dim objAuthenticationServerInfo As New DataObjectV52.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             ' Blank entries carry only their Index, as a string.

@@ -142,7 +142,7 @@ Namespace V32tov52.UserAuth
                         ' 20. With Nds or Ntlm there is entry 1 plus placeholders 2 to 20.
                         ' ActiveDirectory with three domains ends at intServerCnt 5 and adds
                         ' placeholders 5 to 20, sixteen in all.
-                        If intServerCnt < 20 Then
+                        If intServerCnt <= 20 Then
                             For intLocalCnt = intServerCnt To 20
                                 ' Declared inside the loop, so each pass adds a separate object
                                 ' whose only set field is its Index, as text.

@@ -150,7 +150,7 @@ Namespace V34tov52.UserAuth
                                 iNo = 2
                             End If
                         End If
-                        If iNo < 20 Then
+                        If iNo <= 20 Then
                             For idx As Integer = iNo To 20
                                 Dim objInfo As New DRADEVIO.bt.psa.v4.DataObjectV52.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 objInfo.Index = idx.ToString

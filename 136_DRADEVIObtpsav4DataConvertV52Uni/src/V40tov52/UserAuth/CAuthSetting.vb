@@ -168,11 +168,11 @@ Namespace V40tov52.UserAuth
                             End Select
                         End If
                         Dim subAuthenticationServerInfo As DataObjectV52.Device.UserAuth.Parameter.CAuthenticationServerInfo
-                        If intRemainCount < 20 Then
+                        If intRemainCount <= 20 Then
                             ' Padding runs from intRemainCount to 20 inclusive, and each entry
                             ' carries only an Index string. Example: intRemainCount 2 (Nds or
-                            ' Ntlm) adds 19 entries, "2" to "20", for 20 in all. A count of 20 or
-                            ' more adds nothing.
+                            ' Ntlm) adds 19 entries, "2" to "20", for 20 in all. A count over
+                            ' 20 adds nothing.
                             For i = intRemainCount To 20
                                 subAuthenticationServerInfo = New DataObjectV52.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 subAuthenticationServerInfo.Index = i.ToString
