@@ -137,7 +137,7 @@ Namespace V30toV511s.UserAuth
                         ' an Nds server sets listtables to 2, so entries "2" to "20" are added
                         ' after entry "1", nineteen in all. With no server entry, entries "1" to
                         ' "20" are added.
-                        If (listtables < 20) Then
+                        If (listtables <= 20) Then
                             For i = listtables To 20
                                 addServer = New V511s.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                                 addServer.Index = i.ToString()

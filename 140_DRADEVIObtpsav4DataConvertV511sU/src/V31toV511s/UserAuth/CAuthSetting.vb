@@ -151,7 +151,7 @@ Public Class CAuthSetting
                     End If
 
                     ' 残りを未登録の認証サーバー設定で埋める 
-                    If iNextIndex < 20 Then
+                    If iNextIndex <= 20 Then
                         ' The upper bound 20 is inclusive. Continuing the example, padding adds
                         ' indexes "5" through "20", which is 16 blank entries, for 20 in total.
                         ' For Nds and Ntlm, indexes "2" to "20" are added here.

@@ -111,7 +111,7 @@ Public Class CAuthSetting
                     ' example, ActiveDirectory with 3 domains gives the primary entry plus 3
                     ' domain entries, so u2uOpeNO is 5, and indices 5 to 20 add 16 blanks, 20
                     ' entries in all.
-                    If u2uOpeNO < 20 Then
+                    If u2uOpeNO <= 20 Then
                         For i = u2uOpeNO To 20
                             Dim objAuthServerinfo As DataObjectV511s.Device.UserAuth.Parameter.CAuthenticationServerInfo = New DataObjectV511s.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                             objAuthServerinfo.Index = i.ToString()

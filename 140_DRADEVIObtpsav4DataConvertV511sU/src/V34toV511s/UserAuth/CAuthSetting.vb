@@ -128,7 +128,7 @@ Namespace V34toV511s.UserAuth
                         ' ActiveDirectory with 3 domains gives nIndex 5, so slots 5 to 20 are
                         ' added (16 blanks, 20 entries in all). A non-server auth type gives 20
                         ' blanks numbered 1 to 20.
-                        If nIndex < 20 Then
+                        If nIndex <= 20 Then
                             For idx = nIndex To 20
 
                                 Info = New V511s.Device.UserAuth.Parameter.CAuthenticationServerInfo
