@@ -163,7 +163,7 @@ Namespace V30toV34.UserAuth
                         ' For example, ActiveDirectory with 3 domains gives count 5, so padding
                         ' adds Index 5 to 20 and the list holds 20 entries. Padding Index values
                         ' come from count, not from the Index values copied from the domains.
-                        If count < 20 Then
+                        If count <= 20 Then
 
                             'TestMode_DefaultServerとADDomainのHost情報の数が19までしか参入されていないから最大20まで追加する
                             For i = count To 20

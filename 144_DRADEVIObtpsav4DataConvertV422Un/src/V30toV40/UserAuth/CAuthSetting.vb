@@ -114,7 +114,7 @@ Namespace V30toV40.UserAuth
                         ' entries 1 to 4, leaves authIndex at 5, and adds blanks 5 to 20, giving
                         ' 20 entries. A non-server mode leaves authIndex at 1 and adds 20 blank
                         ' entries.
-                        If authIndex < 20 Then
+                        If authIndex <= 20 Then
                             For i = authIndex To 20
                                 authData = New v4.DataObjectV40.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                                 authData.Index = i.ToString()

@@ -139,7 +139,7 @@ Namespace V30toV421.UserAuth
                         End If
 
                         '20から帰ってくるdefaultで不足なindexを補う
-                        If iListCnt < 20 Then
+                        If iListCnt <= 20 Then
 
                             ' Padding runs from iListCnt up to 20 inclusive. For example,
                             ' ActiveDirectory with 3 domains leaves iListCnt at 5, so indexes 5 to

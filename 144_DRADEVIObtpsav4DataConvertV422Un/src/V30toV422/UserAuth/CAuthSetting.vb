@@ -112,7 +112,7 @@ Namespace V30toV422.UserAuth
 						' inclusive. Example: the primary entry plus 3 domains leave the index at
 						' 5, so entries 5 to 20 are added, 20 in all; with no server entries, 1 to
 						' 20 are added.
-						If intServerInfoListIndex < 20 Then
+						If intServerInfoListIndex <= 20 Then
 							For intLoop = intServerInfoListIndex To 20
 								authenticationServerInfo = New DataObjectV422.Device.UserAuth.Parameter.CAuthenticationServerInfo
 								authenticationServerInfo.Index = intLoop.ToString()

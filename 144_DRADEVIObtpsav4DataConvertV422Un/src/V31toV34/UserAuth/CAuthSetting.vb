@@ -153,7 +153,7 @@ Namespace V31toV34.UserAuth
                         End If
 
                         ' 20行に満たない場合には不足分を追加
-                        If j < 20 Then
+                        If j <= 20 Then
                             ' Padding rows get Index j to 20 and no other data. Example:
                             ' ActiveDirectory with 3 domains leaves j = 5, so 16 empty rows
                             ' numbered 5 to 20 are added, giving 20 rows in all.

@@ -119,8 +119,8 @@ Namespace V31toV40.UserAuth
 
                         ' Pads with empty entries numbered intCount through 20 inclusive. With
                         ' intCount 2 (one Nds or Ntlm entry) this adds 19 entries. With intCount 1
-                        ' (no server entry) it adds 20. Nothing is added once intCount reaches 20.
-                        If intCount < 20 Then
+                        ' (no server entry) it adds 20. Nothing is added once intCount passes 20.
+                        If intCount <= 20 Then
                             ' Padding entries get their position as Index. Domain entries added
                             ' above keep the source Index, which need not match their position.
                             For intLoop = intCount To 20

@@ -136,8 +136,8 @@ Public Class CAuthSetting
                     ' Padding runs from iServerInfoIndex through 20 inclusive. With no server
                     ' entries (index 1) this adds twenty empty entries numbered 1 to 20. After an
                     ' Nds or Ntlm primary entry (index 2) it adds entries 2 to 20. When the index
-                    ' has already reached 20 or more, nothing is added.
-                    If iServerInfoIndex < c_AUTH_INFO_SEVER_MAX_COUNT Then
+                    ' has already passed 20, nothing is added.
+                    If iServerInfoIndex <= c_AUTH_INFO_SEVER_MAX_COUNT Then
                         For i = iServerInfoIndex To c_AUTH_INFO_SEVER_MAX_COUNT
 
                             Dim AuthInfo As v4.DataObjectV421.Device.UserAuth.Parameter.CAuthenticationServerInfo = New v4.DataObjectV421.Device.UserAuth.Parameter.CAuthenticationServerInfo

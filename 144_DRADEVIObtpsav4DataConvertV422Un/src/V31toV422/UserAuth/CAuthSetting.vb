@@ -144,11 +144,11 @@ Namespace V31toV422.UserAuth
                         Dim authenticationServerInfo As v442PACKAGE.Device.UserAuth.Parameter.CAuthenticationServerInfo       ' アクティブディレクトリーADGD231
 
                         ' まだ20個になっていない場合
-                        If listCount < 20 Then
+                        If listCount <= 20 Then
                             ' 全部作成
                             For index = listCount To 20
                                 ' Padding runs from listCount to 20 inclusive, so whenever
-                                ' listCount is below 20 the list ends with exactly 20 entries.
+                                ' listCount is at most 20 the list ends with exactly 20 entries.
                                 ' Example: ActiveDirectory with 3 domains gives 4 entries and
                                 ' listCount 5, then blank entries 5 to 20 add 16 more.
                                 authenticationServerInfo = New v442PACKAGE.Device.UserAuth.Parameter.CAuthenticationServerInfo

@@ -134,9 +134,9 @@ Namespace V322toV421.UserAuth
                         End If
                         ' Pads the list with blank entries numbered from i through "20" so later
                         ' slots exist. Example: Nds gives the primary at "1", then blanks "2" to
-                        ' "20", twenty entries in all. Padding runs only while i is below 20. With
+                        ' "20", twenty entries in all. Padding runs only while i is at most 20. With
                         ' no server auth, i stays 1 and all twenty slots are blank.
-                        If i < 20 Then
+                        If i <= 20 Then
                             Dim authenticationServerInfo As DataObjectV421.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             For intCnt = i To 20
                                 authenticationServerInfo = New DataObjectV421.Device.UserAuth.Parameter.CAuthenticationServerInfo()

@@ -137,7 +137,7 @@ Namespace V322toV422.UserAuth
                         ' position as text. Nds or Ntlm leave j = 2, so entries "2" to "20" follow
                         ' the single server. Active Directory with 5 domains leaves j = 7, and
                         ' with 19 or more domains j is 21, so nothing is added.
-                        If j < 20 Then
+                        If j <= 20 Then
                             For i = j To 20
                                 autherInfo = New DRADEVIO.bt.psa.v4.DataObjectV422.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 autherInfo.Index = i.ToString

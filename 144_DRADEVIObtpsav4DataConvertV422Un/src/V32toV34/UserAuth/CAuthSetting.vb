@@ -186,7 +186,7 @@ Namespace V32toV34.UserAuth
                             End Select
                         End If
                         'AuthInfo番号が２０個未満の場合残りを補完する
-                        If iActiveDirectoryDomainCount < 20 Then
+                        If iActiveDirectoryDomainCount <= 20 Then
                             ' Placeholders carry only Index and fill up to index 20. Example: Nds
                             ' or Ntlm leaves the counter at 2, so indexes 2 to 20 are added, 20
                             ' entries in all. With no server entry, indexes 1 to 20 are added.

@@ -114,11 +114,11 @@ Namespace V32toV40.UserAuth
                     End If
 
                     ' Pads the list with blank entries. The counter holds the next index to fill,
-                    ' and padding runs only while it is below 20. With no server entry the counter
+                    ' and padding runs only while it is at most 20. With no server entry the counter
                     ' stays 1, so blanks get indexes "1" to "20" (twenty entries). For example,
                     ' ActiveDirectory with three domains leaves the counter at 5, and blanks get
                     ' "5" to "20", which makes twenty entries in total.
-                    If (_IsActiveDirectoryList < 20) Then
+                    If (_IsActiveDirectoryList <= 20) Then
                         For i = _IsActiveDirectoryList To 20
                             Dim _DesAuthenticationServerInfo As New v4.DataObjectV40.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                             _DesAuthenticationServerInfo.Index = i.ToString()

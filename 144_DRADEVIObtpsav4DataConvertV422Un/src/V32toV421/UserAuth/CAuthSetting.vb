@@ -107,11 +107,11 @@ Public Class CAuthSetting
                         End Select
                     End If
 
-                    ' Padding runs only while iMaxAuthServerList is below 20. With no server entry
+                    ' Padding runs only while iMaxAuthServerList is at most 20. With no server entry
                     ' it is 1, so entries 1 to 20 are added. With Active Directory and 3 domain
                     ' entries it is 5, so 4 real entries plus padded 5 to 20 give 20. With 18
-                    ' domain entries it reaches 20 and nothing is padded.
-                    If iMaxAuthServerList < 20 Then
+                    ' domain entries it reaches 20 and only entry 20 is padded.
+                    If iMaxAuthServerList <= 20 Then
                         For iLoop = iMaxAuthServerList To 20
                             Dim cAuthenticationServerInfo As New DataObjectV421.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             ' Padded entries are numbered by position and take the indices after

@@ -116,7 +116,7 @@ Public Class CAuthSetting
                     ' Pads with blank entries from iServer up to index 20. Example: Nds leaves
                     ' iServer at 2, so blanks 2 to 20 follow the primary, 20 entries in all. Three
                     ' AD domains leave iServer at 5, giving 4 real entries and 16 blanks.
-                    If iServer < 20 Then
+                    If iServer <= 20 Then
                         Dim objSvrInfo As CAuthenticationServerInfo
                         For i = iServer To 20
                             objSvrInfo = New CAuthenticationServerInfo

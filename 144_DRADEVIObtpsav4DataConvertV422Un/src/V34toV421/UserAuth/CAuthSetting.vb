@@ -110,7 +110,7 @@ Namespace V34toV421.UserAuth
                         ' Padding fills indexes intLast to 20. For example, Active Directory with
                         ' 3 domains gives intLast = 5, so 16 blanks are added for a total of 20.
                         ' NDS or NTLM gives 1 entry plus 19 blanks.
-                        If intLast < 20 Then
+                        If intLast <= 20 Then
                             For iCount = intLast To 20
                                 Dim item As New V421.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 ' Padding entries carry their position as the index string, but no

@@ -94,7 +94,7 @@ Public Class CAuthSetting
 
                     ' Pads with empty entries numbered from intIndexLine up to 20. Example: 3
                     ' domains leave intIndexLine at 5, so entries 5 to 20 are added, 20 in all.
-                    If intIndexLine < 20 Then
+                    If intIndexLine <= 20 Then
                         For intItemNoInitialize = intIndexLine To 20
                             AuthenticationServer = New DataObjectV422.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             AuthenticationServer.Index = intItemNoInitialize.ToString()

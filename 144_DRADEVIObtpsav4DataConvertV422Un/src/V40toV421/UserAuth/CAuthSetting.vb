@@ -113,7 +113,7 @@ Namespace V40toV421.UserAuth
                         ' inclusive. With Nds or Ntlm, loopServerInfo is 2, so 19 blank entries
                         ' follow entry 1, giving 20. With ActiveDirectory and 3 domains, it is 5,
                         ' and 16 blanks are added.
-                        If loopServerInfo < 20 Then
+                        If loopServerInfo <= 20 Then
                             For i = loopServerInfo To 20
                                 item = New V421.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 item.Index = i.ToString

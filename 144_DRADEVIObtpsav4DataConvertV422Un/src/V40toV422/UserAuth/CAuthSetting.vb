@@ -135,7 +135,7 @@ Namespace V40toV422.UserAuth
                         ' Placeholders run from j to 20 inclusive. For example, an Nds server
                         ' gives j = 2 and adds 19 placeholders, slots 2 to 20. With 19 domains j
                         ' reaches 21 and nothing is added.
-                        If j < 20 Then
+                        If j <= 20 Then
                             Dim auth_list As v4.DataObjectV422.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             For x = j To 20
                                 auth_list = New v4.DataObjectV422.Device.UserAuth.Parameter.CAuthenticationServerInfo
