@@ -170,7 +170,7 @@ Namespace V30toV50.UserAuth
                             End Select
                         End If
                         ''------------------------------ ADD 2010/10/20 修正No.016 (PSD側は2010/5/27 修正No.024) -->
-                        If (intSetCount < 20) Then
+                        If (intSetCount <= 20) Then
                             ' Fills the remaining slots up to 20 with blank entries that carry
                             ' only their Index. Example: Ntlm leaves intSetCount at 2, so entries
                             ' "2" to "20" are added. A non-Server auth type leaves it at 1 and

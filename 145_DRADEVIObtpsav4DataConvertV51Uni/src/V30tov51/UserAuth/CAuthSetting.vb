@@ -184,7 +184,7 @@ Namespace V30tov51.UserAuth
                         End If
 
                         ' 空のサーバ設定を設定
-                        If intMaxSrvNo < 20 Then ' サーバ設定開始番号が２０より小さい場合
+                        If intMaxSrvNo <= 20 Then ' サーバ設定開始番号が２０以下の場合
                             ' The range includes 20, so from intMaxSrvNo 2 this adds 19 entries.
                             ' Each blank entry carries only its number as Index; other fields keep
                             ' whatever a new object holds.

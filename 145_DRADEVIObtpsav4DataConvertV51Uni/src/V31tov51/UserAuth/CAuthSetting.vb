@@ -145,7 +145,7 @@ Namespace V31tov51.UserAuth
                     ' Blank entries numbered index2 through 20 are appended. With 3 domains,
                     ' index2 is 5 and 16 blanks are added, for a total of 20. With no matching
                     ' server, index2 is 1 and the list gets 20 blanks numbered 1 to 20.
-                    If index2 < 20 Then
+                    If index2 <= 20 Then
                         Dim value As CAuthenticationServerInfo
                         For index = index2 To 20
                             value = New CAuthenticationServerInfo

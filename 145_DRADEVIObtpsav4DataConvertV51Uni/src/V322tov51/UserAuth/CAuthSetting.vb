@@ -189,11 +189,11 @@ Namespace V322tov51.UserAuth
                         End If
 
                         'Indexが1～20で、1件目のマスタ情報 or nCのActiveDirectoryDomainInfo を参考に設定する 
-                        If nCount < 20 Then
+                        If nCount <= 20 Then
                             ' Adds empty entries with only Index set, numbered from nCount through
                             ' 20. Example: Nds gives placeholders 2 to 20, 20 entries in all. With
                             ' no master, the placeholders run from 1 to 20. Nothing is added once
-                            ' nCount is 20 or more.
+                            ' nCount is over 20.
                             For i As Integer = nCount To 20
 
                                 svrInfo = New DRADEVIO.bt.psa.v4.DataObjectV51.Device.UserAuth.Parameter.CAuthenticationServerInfo

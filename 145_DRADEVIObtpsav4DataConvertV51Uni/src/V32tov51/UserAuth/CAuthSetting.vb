@@ -166,7 +166,7 @@ Namespace V32tov51.UserAuth
                         ' Fills the remaining slots with blank entries up to and including 20. For
                         ' example, a primary plus 5 domains leaves intListNumber at 7, so slots 7
                         ' to 20 (14 entries) are added, for 20 in total.
-                        If intListNumber < 20 Then
+                        If intListNumber <= 20 Then
                             For i = intListNumber To 20
                                 objServerInfo = New DataObjectV51.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                                 ' Only Index is set; every other field keeps its constructor

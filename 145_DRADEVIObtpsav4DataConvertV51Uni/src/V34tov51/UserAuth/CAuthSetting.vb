@@ -143,7 +143,7 @@ Public Class CAuthSetting
                     ' Pads with empty entries indexed from the running count up to 20. Example:
                     ' Nds adds index 1, so placeholders 2 to 20 follow, 20 entries in all. With no
                     ' server, the placeholders run from 1 to 20.
-                    If intAuthenticationServerInfoListCount < 20 Then
+                    If intAuthenticationServerInfoListCount <= 20 Then
                         For intIndex = intAuthenticationServerInfoListCount To 20
                             Dim objDevice5SAuthServerInfo5 As New DataObjectV51.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             objDevice5SAuthServerInfo5.Index = intIndex.ToString

@@ -173,7 +173,7 @@ Namespace V40tov51.UserAuth
                         ' With no server auth that is 20 entries, 1 to 20. With Active Directory
                         ' and 3 domains, intCount is 5 and entries 5 to 20 are added. Added
                         ' domains keep their source Index, not intCount.
-                        If intCount < 20 Then
+                        If intCount <= 20 Then
 
                             Dim n As Integer
                             For n = intCount To 20
