@@ -149,8 +149,8 @@ Public Class CAuthSetting
                     ' Pads the list with blank entries numbered from index through 20. Examples:
                     ' with no server entries, 20 blanks numbered 1 to 20; for Nds or Ntlm, entry 1
                     ' plus blanks 2 to 20, which is 20 entries. When Active Directory leaves index
-                    ' at 20 or above, nothing is added.
-                    If index < 20 Then
+                    ' above 20, nothing is added.
+                    If index <= 20 Then
                         For a = index To 20
                             Dim authData As New DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             authData.Index = a.ToString

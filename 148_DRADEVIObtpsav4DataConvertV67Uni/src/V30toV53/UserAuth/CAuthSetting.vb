@@ -138,7 +138,7 @@ Namespace V30toV53.UserAuth
                         ' Blanks run from ServerCount through 20 inclusive. Example: for Nds,
                         ' entry "1" is followed by blanks "2" to "20", 20 entries in total. With
                         ' no server, the blanks are "1" to "20".
-                        If ServerCount < 20 Then
+                        If ServerCount <= 20 Then
                             '残りをBlankで埋める
                             Dim oServer As Dest.Parameter.CAuthenticationServerInfo
                             For singleInfoCount = ServerCount To 20

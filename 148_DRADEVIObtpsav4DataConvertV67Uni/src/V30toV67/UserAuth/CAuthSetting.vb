@@ -167,7 +167,7 @@ Namespace V30toV67.UserAuth
                         ' Index set to its slot number. Example: iIndex 2 adds blank slots 2 to
                         ' 20, which with the head entry makes 20 entries. iIndex 1 adds 20 blank
                         ' slots.
-                        If (iIndex < 20) Then
+                        If (iIndex <= 20) Then
                             For i = iIndex To 20
                                 infoTemp = New DataObjectV67.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 infoTemp.Index = (i).ToString

@@ -155,7 +155,7 @@ Public Class CAuthSetting
                     ' For ActiveDirectory with 3 domain entries, intCount is 5, so 16 blanks are
                     ' added: 1 + 3 + 16 = 20. With 19 or more domain entries intCount reaches 21
                     ' and nothing is added.
-                    If intCount < 20 Then
+                    If intCount <= 20 Then
                         For intAuthCount = intCount To 20
                             Dim objAuth As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             objAuth.Index = intAuthCount.ToString

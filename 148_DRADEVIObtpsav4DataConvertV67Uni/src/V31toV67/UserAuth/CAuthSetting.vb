@@ -194,7 +194,7 @@ Namespace V31toV67.UserAuth
                         ' Active Directory with 3 domains gives nCnt 5, so placeholders "5" to
                         ' "20" follow and the list has 20 entries. Without the Server auth type,
                         ' all 20 entries are placeholders "1" to "20".
-                        If nCnt < 20 Then
+                        If nCnt <= 20 Then
                             For i = nCnt To 20
                                 Dim dsai As New DataObjectV67.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                                 dsai.Index = i.ToString()

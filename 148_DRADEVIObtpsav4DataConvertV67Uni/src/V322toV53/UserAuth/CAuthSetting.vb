@@ -174,7 +174,7 @@ Namespace V322toV53.UserAuth
                                     intServerNum = 2
                             End Select
                         End If
-                        If intServerNum < 20 Then
+                        If intServerNum <= 20 Then
                             For intIndex = intServerNum To 20
                                 ' Placeholders carry only an Index; every other member keeps its
                                 ' default value.

@@ -190,7 +190,7 @@ Public Class CAuthSetting
                     ' Pads the list with blank entries up to Index "20". Nds or Ntlm adds 2 to 20,
                     ' giving 20 entries in total. AD with 3 domains adds 5 to 20. AD with 19 or
                     ' more domains leaves the counter at 21 and adds none.
-                    If nAuthenticationServerInfoNo < 20 Then
+                    If nAuthenticationServerInfoNo <= 20 Then
                         ' Entryで設定できるactive domainのindex
                         For nCount = nAuthenticationServerInfoNo To 20
                             Dim objActiveDirectoryDomainInfo As New DataObjectV67.Device.UserAuth.Parameter.CAuthenticationServerInfo

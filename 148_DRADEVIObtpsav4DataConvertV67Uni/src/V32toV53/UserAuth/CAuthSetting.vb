@@ -196,7 +196,7 @@ Namespace V32toV53.UserAuth
                             End Select
                         End If
                         '残りの行を追加
-                        If GetIndex < 20 Then
+                        If GetIndex <= 20 Then
                             ' Placeholders fill from GetIndex through 20 inclusive. For example, 5
                             ' domains give rows 1 to 6, GetIndex 7 and placeholders 7 to 20, which
                             ' is 20 rows in all. With 19 domains GetIndex is 21 and no placeholder

@@ -136,8 +136,8 @@ Public Class CAuthSetting
                     ' Pads with empty entries numbered iCntList through 20. Example: NDS leaves
                     ' iCntList at 2, so 19 placeholders (2 to 20) are added for 20 entries in
                     ' total. With 5 AD domains iCntList is 7, giving 1 master, 5 domains and 14
-                    ' placeholders. When iCntList is 20 or more nothing is added.
-                    If iCntList < 20 Then
+                    ' placeholders. When iCntList is over 20 nothing is added.
+                    If iCntList <= 20 Then
                         For i = iCntList To 20
                             objMasterInfo = New DataObjectV67.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             objMasterInfo.Index = i.ToString

@@ -128,10 +128,10 @@ Namespace V34toV53.UserAuth
                             End If
                         End If
                         'eB‚̃[‚Є‚Ь‚Ē
-                        If intIndex < 20 Then
+                        If intIndex <= 20 Then
                             ' Adds empty entries numbered intIndex to 20. Example: ActiveDirectory
                             ' with 3 extra domains ends with intIndex 5 and adds slots 5 to 20,
-                            ' which is 16 entries, for 20 in all. When intIndex is 20 or more,
+                            ' which is 16 entries, for 20 in all. When intIndex is over 20,
                             ' nothing is added.
                             For intIdx = intIndex To 20
                                 Dim objAuthenticationServerInfo As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo = New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo()

@@ -142,7 +142,7 @@ Public Class CAuthSetting
 
 
                     '20行の間データが登録されてなければ空白データを追加する
-                    If intServerPri < 20 Then
+                    If intServerPri <= 20 Then
                         Dim objAuthenticationServerInfo As PsaV67.Device.UserAuth.Parameter.CAuthenticationServerInfo
                         ' Blank rows are numbered from intServerPri through 20. For example, Nds
                         ' gives one real row and then 2 to 20 adds 19 blanks, 20 in all.

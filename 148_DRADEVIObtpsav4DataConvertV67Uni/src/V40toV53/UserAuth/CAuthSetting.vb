@@ -155,7 +155,7 @@ Namespace V40toV53.UserAuth
                                 End Select
                         End Select
                         '20件登録されていなければ追加
-                        If (nUnitIndex < 20) Then
+                        If (nUnitIndex <= 20) Then
                             ' The upper bound is inclusive. For example, an AD head with 3 domains
                             ' leaves nUnitIndex at 5, so blanks 5 to 20 are added (16 entries) and
                             ' the list holds 20. With Nds or Ntlm, blanks 2 to 20 are added.

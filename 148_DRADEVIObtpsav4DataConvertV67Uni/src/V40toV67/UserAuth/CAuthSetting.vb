@@ -143,7 +143,7 @@ Namespace V40toV67.UserAuth
 						End If
 						'20まで設定値をクリアして埋めます
 						Dim tmp As v4.DataObjectV67.Device.UserAuth.Parameter.CAuthenticationServerInfo
-						If iCnt < 20 Then
+						If iCnt <= 20 Then
 							For i = iCnt To 20
 								' Padding entries set only Index. Everything else keeps the new
 								' object's values.
