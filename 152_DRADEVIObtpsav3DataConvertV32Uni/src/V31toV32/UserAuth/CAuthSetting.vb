@@ -102,9 +102,9 @@ Public Class CAuthSetting
                     End If
                     ' The list is padded with blank entries numbered from iCount through 20, so a
                     ' list with no entries gets 20 of them. With 3 domains iCount is 5, so entries
-                    ' 5 to 20 are added, 20 in all. When iCount is already 20 or more, nothing is
+                    ' 5 to 20 are added, 20 in all. When iCount is already over 20, nothing is
                     ' added.
-                    If (iCount < 20) Then
+                    If (iCount <= 20) Then
                         For i = iCount To 20
                             Dim objV32 As New DataObjectV32.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             objV32.Index = i.ToString
