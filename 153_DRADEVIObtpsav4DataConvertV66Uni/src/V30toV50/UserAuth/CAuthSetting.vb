@@ -125,7 +125,7 @@ Namespace V30toV50.UserAuth
                         ' other AuthType leaves intCount at 1, giving twenty blank entries. Active
                         ' Directory with 5 domains leaves intCount at 7, adding 14 blanks. With 19
                         ' or more domains intCount reaches 21 and nothing is added.
-                        If intCount < 20 Then
+                        If intCount <= 20 Then
                             Dim objAddItem As obj50.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             For i As Integer = intCount To 20
                                 objAddItem = New obj50.Device.UserAuth.Parameter.CAuthenticationServerInfo

@@ -160,7 +160,7 @@ Namespace V30toV53.UserAuth
                         ' leaves nCountNum at 2, so blanks 2 to 20 make 20 entries. Active
                         ' Directory with 3 domains leaves nCountNum at 5, so blanks 5 to 20 are
                         ' added.
-                        If (nCountNum < 20) Then
+                        If (nCountNum <= 20) Then
                             For nCount As Integer = nCountNum To 20
 
                                 objAuthenticationServerInfo = New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo

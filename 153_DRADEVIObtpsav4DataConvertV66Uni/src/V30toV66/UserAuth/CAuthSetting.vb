@@ -135,7 +135,7 @@ Namespace V30toV66.UserAuth
                             End Select
                         End If
                         ' After 19 domains intCount is 21, so no padding is added.
-                        If intCount < 20 Then
+                        If intCount <= 20 Then
                             For i = intCount To 20
                                 objAuthenticationServerInfo = New DRADEVIO.bt.psa.v4.DataObjectV66.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 objAuthenticationServerInfo.Index = i.ToString

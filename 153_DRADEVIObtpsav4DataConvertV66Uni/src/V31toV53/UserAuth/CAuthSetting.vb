@@ -171,7 +171,7 @@ Namespace V31toV53.UserAuth
                         ' Appends blank entries numbered from count through 20. Example: for NDS,
                         ' count is 2, so blanks "2" to "20" follow entry "1", giving twenty
                         ' entries. With no server, blanks "1" to "20" are added.
-                        If count < 20 Then
+                        If count <= 20 Then
                             For index = count To 20
                                 objCAuthenticationServerInfo = New v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 objCAuthenticationServerInfo.Index = index.ToString

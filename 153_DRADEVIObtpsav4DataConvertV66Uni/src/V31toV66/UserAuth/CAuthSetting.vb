@@ -129,7 +129,7 @@ Namespace V31toV66.UserAuth
 						End If
 
                         'データのないIndexに対し、空データを設定する
-                        If iPriorityIndex < 20 Then
+                        If iPriorityIndex <= 20 Then
                             ' Example: Active Directory with 3 domain entries leaves
                             ' iPriorityIndex at 5, so slots 5 to 20 get 16 blank entries, 20 in
                             ' all. When AuthType is not "Server", all 20 slots are blank.

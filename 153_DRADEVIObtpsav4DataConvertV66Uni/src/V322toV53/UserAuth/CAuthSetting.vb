@@ -177,7 +177,7 @@ Namespace V322toV53.UserAuth
 
                         'CAuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(x)
                         '残りを空情報で埋める
-                        If num < 20 Then
+                        If num <= 20 Then
                             Dim autinfo As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             ' The bound 20 is inclusive, and each blank entry's Index is its slot
                             ' number as text.

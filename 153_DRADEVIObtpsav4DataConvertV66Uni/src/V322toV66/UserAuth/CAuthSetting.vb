@@ -193,7 +193,7 @@ Namespace V322toV66.UserAuth
                 ' Pads the list with blank entries numbered wk_bNo to 20. Example: Ntlm leaves
                 ' wk_bNo at 2, which adds blanks 2..20, 19 entries, for 20 in total. Three AD
                 ' domains give wk_bNo 5, which adds blanks 5..20, 16 entries, for 1 + 3 + 16 = 20.
-                If wk_bNo < 20 Then
+                If wk_bNo <= 20 Then
                     For i = wk_bNo To 20
                         Dim objAuthenticationServerInfo As New CAuthenticationServerInfo
                         ' Index is a string in the V66 model, so the loop counter is converted.

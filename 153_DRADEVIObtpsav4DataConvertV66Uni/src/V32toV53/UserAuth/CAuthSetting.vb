@@ -138,7 +138,7 @@ Public Class CAuthSetting
                     End If
                     ' When the auth type is not "Server", or the server type is none of the three,
                     ' startNum is still 1. Twenty placeholders indexed "1" to "20" are then added.
-                    If startNum < 20 Then
+                    If startNum <= 20 Then
                         For i = startNum To 20
                             objAuthenticationServerInfo = New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             objAuthenticationServerInfo.Index = i.ToString()

@@ -124,10 +124,10 @@ Namespace V32toV66.UserAuth
                             End If
                         End If
 
-                        ' Pads with empty entries numbered k to 20; with k of 20 or more nothing
+                        ' Pads with empty entries numbered k to 20; with k over 20 nothing
                         ' is added. Example: Nds leaves k = 2, so placeholders "2" to "20" follow
                         ' slot 1, giving 20 entries.
-                        If k < 20 Then
+                        If k <= 20 Then
                             For i = k To 20
                                 Dim authentication As New v66Data.Parameter.CAuthenticationServerInfo
                                 ' The placeholder's index is its slot number as text.

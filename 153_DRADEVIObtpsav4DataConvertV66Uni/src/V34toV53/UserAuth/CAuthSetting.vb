@@ -150,7 +150,7 @@ Namespace V34toV53.UserAuth
                         ' Pads with blank entries from intCount through 20 inclusive. With 3
                         ' domains, intCount is 5, so Index "5" to "20" are added: 1 + 3 + 16 = 20
                         ' entries.
-                        If intCount < 20 Then
+                        If intCount <= 20 Then
                             For i = intCount To 20
                                 destAuthenticationServerInfo = New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                                 ' Index is stored as text, matching the "1" used for the primary

@@ -134,7 +134,7 @@ Namespace V34toV66.UserAuth
                         End If
 
                         ' Create other items of AuthenticationServerInfoList
-                        If intSelectedIndex < 20 Then
+                        If intSelectedIndex <= 20 Then
                             ' Example: Active Directory with 3 domains ends the loop above at
                             ' intSelectedIndex 5, so blanks 5 to 20 are added (16 entries), for 20
                             ' in total. Nds or Ntlm start at 2 and add 19 blanks.

@@ -129,7 +129,7 @@ Public Class CAuthSetting
             ' Fills the remaining slots with empty entries numbered intIndex through 20. Example:
             ' Nds adds one entry, so intIndex is 2 and the fillers are 2..20, giving 20 in total.
             ' With no server entry, slots 1..20 are all fillers.
-            If intIndex < 20 Then
+            If intIndex <= 20 Then
                 For intCount = intIndex To 20
                     Dim tmpAuthServerInfoList As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                     tmpAuthServerInfoList.Index = intCount.ToString()

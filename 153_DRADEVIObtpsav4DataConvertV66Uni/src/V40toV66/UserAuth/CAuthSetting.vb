@@ -148,7 +148,7 @@ Namespace V40toV66.UserAuth
 
                             End If
 
-                            If (nRet < 20) Then
+                            If (nRet <= 20) Then
 
                                 Dim objNoEntry As DataObjectV66.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
