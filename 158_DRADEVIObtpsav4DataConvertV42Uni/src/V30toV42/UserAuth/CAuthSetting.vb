@@ -132,7 +132,7 @@ Namespace V30toV42.UserAuth
                             End Select
                         End If
                         'サーバ設定情報リストの作成
-                        If cntList < 20 Then
+                        If cntList <= 20 Then
                             ' Both bounds are inclusive, so the last blank entry gets index 20.
                             For cntCreateList = cntList To 20
                                 Dim item As New DestParam.CAuthenticationServerInfo

@@ -100,8 +100,8 @@ Namespace V31toV42.UserAuth
 			End If
 			' Pads with blank entries numbered from ConverIndex to 20 inclusive. For example, Nds
 			' or Ntlm leaves ConverIndex at 2, so 19 blanks are added for 20 entries in all; a
-			' non-server mode adds entries 1 to 20. This runs only while ConverIndex is below 20.
-			If ConverIndex < 20 Then
+			' non-server mode adds entries 1 to 20. This runs only while ConverIndex is at most 20.
+			If ConverIndex <= 20 Then
 				For index = ConverIndex To 20
 					Dim WorkAuthenticationServerInfo As New v4doV42.Device.UserAuth.Parameter.CAuthenticationServerInfo
 					WorkAuthenticationServerInfo.Index = index.ToString

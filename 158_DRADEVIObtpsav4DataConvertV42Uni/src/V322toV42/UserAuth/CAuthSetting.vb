@@ -147,7 +147,7 @@ Namespace V322toV42.UserAuth
                         ' Fills the remaining numbers up to 20 with entries that carry only an
                         ' Index. Example: index 5 adds entries 5 to 20, giving 20 in all, and
                         ' index 1 adds entries 1 to 20.
-                        If index < 20 Then
+                        If index <= 20 Then
                             ' AuthenticationServerInfoList(index)～(20)
                             For i = index To 20
                                 cAuthServerInfo = New DataObjectV42.Device.UserAuth.Parameter.CAuthenticationServerInfo

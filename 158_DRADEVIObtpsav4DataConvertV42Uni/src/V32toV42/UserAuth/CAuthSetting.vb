@@ -128,9 +128,9 @@ Namespace V32toV42.UserAuth
                                     j = 2
                             End Select
                         End If
-                        ' Padding runs only while j is below 20. For j = 2 it adds blank entries
+                        ' Padding runs only while j is at most 20. For j = 2 it adds blank entries
                         ' numbered 2 to 20, and for j = 1 it adds 1 to 20.
-                        If j < 20 Then
+                        If j <= 20 Then
                             For index = j To 20
                                 serverInfo = New v4.DataObjectV42.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 ' Blank slots carry only their number as text. Every other field

@@ -110,7 +110,7 @@ Namespace V34toV42.UserAuth
                                         index = 2
                                 End Select
                         End Select
-                        If index < 20 Then
+                        If index <= 20 Then
                             ' Pads with blank entries whose Index continues from the counter, up
                             ' to slot 20 inclusive. With three domain entries the counter is 5, so
                             ' slots 5 to 20 are added: 1 + 3 + 16 = 20 entries. With no server

@@ -126,7 +126,7 @@ Namespace V40toV42.UserAuth
                         End Select
 
                         ' Make zero record. 
-                        If intPos < 20 Then
+                        If intPos <= 20 Then
                             ' Blank entries get their position as Index. Active Directory entries
                             ' keep the source Index, so the blanks are numbered by position, not
                             ' by the source values.
