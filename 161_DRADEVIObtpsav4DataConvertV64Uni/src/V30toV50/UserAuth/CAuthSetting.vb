@@ -128,8 +128,8 @@ Public Class CAuthSetting
                         End Select
                     End If
 
-                    If settingindex < 20 Then
-                        ' Padding runs only while settingindex is below 20 and fills indices
+                    If settingindex <= 20 Then
+                        ' Padding runs only while settingindex is at most 20 and fills indices
                         ' settingindex through 20 with blank entries. With no server entries it
                         ' adds indices 1 to 20. An Active Directory setup with 3 domain entries
                         ' reaches settingindex 5, so indices 5 to 20 are added, giving 1 + 3 + 16

@@ -174,8 +174,8 @@ Namespace V30toV53.UserAuth
                         ' Adds blank entries with Index from intListNumberIndex through 20. For
                         ' example, three domains give intListNumberIndex 5, so 16 blanks follow
                         ' and the list holds 1 + 3 + 16 = 20 entries. Nothing is added once the
-                        ' index reaches 20.
-                        If intListNumberIndex < 20 Then
+                        ' index passes 20.
+                        If intListNumberIndex <= 20 Then
                             For intIndex = intListNumberIndex To 20
                                 Dim objTmpAuthenticationServerInfo As New V53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 ' Blank entries carry only an Index; copied domain entries keep

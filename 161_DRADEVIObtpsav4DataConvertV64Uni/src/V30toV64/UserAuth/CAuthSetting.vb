@@ -165,7 +165,7 @@ Namespace V30toV64.UserAuth
                         ' (nIndex 2), slots 2 to 20 are added, 20 entries in all. With no server
                         ' (nIndex 1), slots 1 to 20 are added. For AD with 3 domains (nIndex 5),
                         ' slots 5 to 20 are added: 1 + 3 + 16 = 20.
-                        If nIndex < 20 Then
+                        If nIndex <= 20 Then
                             For nloop = nIndex To 20
                                 objAuth = New V4DataObject.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 objAuth.Index = nloop.ToString

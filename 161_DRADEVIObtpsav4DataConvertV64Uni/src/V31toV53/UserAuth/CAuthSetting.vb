@@ -174,14 +174,14 @@ Namespace V31toV53.UserAuth
             '-------------------------------------------------------------------------------------
             ' 残りEntryInfo(False)作成
             '-------------------------------------------------------------------------------------
-            If nSettingNum < 20 Then
+            If nSettingNum <= 20 Then
               Dim entryInfo As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
               ' Pads the server list with blank entries numbered from nSettingNum through 20, so
               ' the list ends at index 20. With Nds or Ntlm, nSettingNum is 2, so 19 blanks follow
               ' the one server. With ActiveDirectory and 3 domains it is 5, giving 1 + 3 + 16 = 20
               ' entries. When AuthType is not "Server", all 20 entries are blanks starting at 1.
-              ' No padding is added once nSettingNum reaches 20.
+              ' No padding is added once nSettingNum passes 20.
               For i = nSettingNum To 20
                 entryInfo = New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                 entryInfo.Index = i.ToString

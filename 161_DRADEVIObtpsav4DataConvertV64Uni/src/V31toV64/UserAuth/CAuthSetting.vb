@@ -157,7 +157,7 @@ Public Class CAuthSetting
                     ' total. Nds or Ntlm gives fillers 2 to 20. A non-Server auth type gives
                     ' fillers 1 to 20. Filler indices continue from the count and ignore the
                     ' copied source Index values.
-                    If lngCount02 < 20 Then
+                    If lngCount02 <= 20 Then
                         For lngCount01 = lngCount02 To 20
                             objCAuthenticationServerInfo = New V64.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             objCAuthenticationServerInfo.Index = lngCount01.ToString

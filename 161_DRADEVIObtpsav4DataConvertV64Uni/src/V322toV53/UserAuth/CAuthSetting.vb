@@ -157,7 +157,7 @@ Namespace V322toV53.UserAuth
                             End If
                         End If
                         'Backup Restore No DomainName で Load すると例外が発生する不具合修正 End - ↑
-                        If (j < 20) Then
+                        If (j <= 20) Then
                             For i = j To 20
                                 ' Padding entries only have Index set; every other member keeps
                                 ' the object's defaults.

@@ -152,7 +152,7 @@ Namespace V322toV64.UserAuth
                         ' An index of 21 or more means every slot is filled, so no padding is
                         ' added. Without server authentication, index stays 1 and the list becomes
                         ' 20 blank entries numbered "1" to "20".
-                        If index < 20 Then
+                        If index <= 20 Then
                             Dim paramV64 As DataObjectV64.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             For Cnt = index To 20
                                 ' Padding entries carry only their slot number.

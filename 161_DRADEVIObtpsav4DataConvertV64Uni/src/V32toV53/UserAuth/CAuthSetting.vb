@@ -184,7 +184,7 @@ Namespace V32toV53.UserAuth
                         End If
 
                         'デフォルトサーバー以外の空情報を追加する
-                        If nCount < 20 Then
+                        If nCount <= 20 Then
                             ' Blank entries run from nCount to 20 inclusive. For example,
                             ' ActiveDirectory with 5 domains leaves nCount at 7, which adds 14
                             ' blanks for 20 entries in all. Nds or Ntlm adds 19 blanks after index

@@ -141,7 +141,7 @@ Namespace V32toV64.UserAuth
                                     listIndex = 2
                             End Select
                         End If
-                        If listIndex < 20 Then
+                        If listIndex <= 20 Then
                             ' The range is inclusive. With listIndex 2 this adds indexes 2 to 20,
                             ' which is 19 placeholders.
                             For count = listIndex To 20

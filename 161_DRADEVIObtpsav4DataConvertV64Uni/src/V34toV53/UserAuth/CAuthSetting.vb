@@ -162,7 +162,7 @@ Namespace V34toV53.UserAuth
                     ' Nds leaves the counter at 2, so slots 2 to 20 add 19 blanks, 20 entries in
                     ' all. A non-server type starts at 1 and gets 20 blanks. Active Directory with
                     ' 19 or more domains reaches 21 and adds none.
-                    If intCountAuthServerList < 20 Then
+                    If intCountAuthServerList <= 20 Then
                         For intCount = intCountAuthServerList To 20
                             Dim objAuthNew As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                             ' The placeholder Index is the slot number as text.

@@ -141,7 +141,7 @@ Namespace V34toV64.UserAuth
                             End Select
                         End If
                         ' 認証の種類がサーバ以外、且つ、データが１件の時など
-                        If iAuthServerOut < 20 Then
+                        If iAuthServerOut <= 20 Then
                             For iAutoCnt = iAuthServerOut To 20
                                 ' Each pad is a new object. Apart from Index, it keeps its
                                 ' constructor defaults.

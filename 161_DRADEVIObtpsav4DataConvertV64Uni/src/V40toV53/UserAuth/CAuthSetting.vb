@@ -148,7 +148,7 @@ Namespace V40toV53.UserAuth
 						' Active Directory domains, IndexCnt is 5, so entries 5 to 20 are added,
 						' giving 1 + 3 + 16 = 20 entries. When AuthType is not "Server", IndexCnt
 						' stays 1 and entries 1 to 20 are all blank.
-						If IndexCnt < 20 Then
+						If IndexCnt <= 20 Then
 							For Index = IndexCnt To 20
 
 								Dim Serverinf As New Parameter.CAuthenticationServerInfo

@@ -164,10 +164,10 @@ Namespace V40toV64.UserAuth
                         End Select
 
                         '残りを設定：ラベル1を基準に作成
-                        If (intDestCnt < 20) Then
+                        If (intDestCnt <= 20) Then
                             ' The loop includes 20. Example: intDestCnt 2 adds blank slots 2 to
                             ' 20, which is 19 entries, for 20 in total. When intDestCnt is exactly
-                            ' 20, the check above skips the loop.
+                            ' 20, only slot 20 is added.
                             For Index = intDestCnt To 20
                                 Dim objAuthServerInfo As New DataObjectV64.Device.UserAuth.Parameter.CAuthenticationServerInfo
                                 ' Padded entries carry only their slot number, as a string. Domain
