@@ -157,11 +157,11 @@ Namespace V40toV53.UserAuth
             End If
 
             ' Blank entries fill from intServerCount through 20 inclusive, and only when the
-            ' counter is below 20. For example, ActiveDirectory with 3 domains gives entry 1, the
+            ' counter is at most 20. For example, ActiveDirectory with 3 domains gives entry 1, the
             ' 3 domain entries and a counter of 5, so blanks 5 to 20 are added, 20 entries in all.
             ' For a non-Server auth type the counter stays 1, so the list is 20 blanks indexed 1
             ' to 20.
-            If intServerCount < 20 Then
+            If intServerCount <= 20 Then
                 For i = intServerCount To 20
                     infoAuth = New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
                     ' Blank entries take the counter as their Index, while domain entries keep the
