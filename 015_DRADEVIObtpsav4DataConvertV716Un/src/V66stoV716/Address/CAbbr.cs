@@ -74,16 +74,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V66stoV716.Address
                             || source.EditFlag == V66sCommon.CEnumDefine.EEditFlag.Appended
                             || source.EditFlag == V66sCommon.CEnumDefine.EEditFlag.Modified)
                         {
-                            if (IsEnableSendMode(source) == true)
+                            if (IsEnableSendMode(source) == true && intUpdateCount < intListCount)
                             {
                                 // Source and target are paired by count, not by number. Usable
                                 // sources beyond the number of target slots are not copied.
-                                if (intUpdateCount < intListCount)
-                                {
-                                    V716Address.CAbbr dest = destList[intIndexList[intUpdateCount]];
-                                    ConvertItem(source, ref dest);
-                                    intUpdateCount++;
-                                }
+                                V716Address.CAbbr dest = destList[intIndexList[intUpdateCount]];
+                                ConvertItem(source, ref dest);
+                                intUpdateCount++;
                             }
                         }
                     }
