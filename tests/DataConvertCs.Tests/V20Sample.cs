@@ -38,5 +38,25 @@ namespace DataConvertCs.Tests
             data.Authentication.TrackCollection.Add(track);
             return data;
         }
+
+        /// <summary>
+        /// NewData with server authentication against Active Directory and the given number of
+        /// domains ("domain1" with Index "2", "domain2" with Index "3", ...).
+        /// </summary>
+        public static V20.CDeviceData NewActiveDirectoryData(int domains)
+        {
+            var data = NewData();
+            data.Authentication.AuthSetting.AuthMode.AuthType = "Server";
+            var server = data.Authentication.AuthSetting.AuthMode.ServerSetting;
+            server.ServerType = "ActiveDirectory";
+            for (int i = 1; i <= domains; i++)
+            {
+                var domain = new V20.UserAuth.Parameter.CActiveDirectoryDomainInfo();
+                domain.Index = (i + 1).ToString();
+                domain.ActiveDirectoryDomain = "domain" + i;
+                server.ActiveDirectoryDomainInfoList.Add(domain);
+            }
+            return data;
+        }
     }
 }

@@ -35,17 +35,7 @@ namespace DataConvertCs.Tests
         [Fact]
         public void ActiveDirectoryWithEighteenDomainsKeepsEachDomainAndTwentyServers()
         {
-            var data = V20Sample.NewData();
-            data.Authentication.AuthSetting.AuthMode.AuthType = "Server";
-            var server = data.Authentication.AuthSetting.AuthMode.ServerSetting;
-            server.ServerType = "ActiveDirectory";
-            for (int i = 1; i <= 18; i++)
-            {
-                var domain = new V20.UserAuth.Parameter.CActiveDirectoryDomainInfo();
-                domain.Index = (i + 1).ToString();
-                domain.ActiveDirectoryDomain = "domain" + i;
-                server.ActiveDirectoryDomainInfoList.Add(domain);
-            }
+            var data = V20Sample.NewActiveDirectoryData(18);
 
             var v727 = V20toV727.CConvertDevice.DataDatatoV727(data, new CAppOption(), false).Authentication.AuthSetting.AuthMode.ServerSetting;
 
