@@ -56,6 +56,7 @@ Namespace V70toV72.UserAuth
                             ' 2 and flags None, Add, Modify, None at 2..5, the slots are 2, 4 and
                             ' 5. Three eligible sources overwrite them in that order, and the
                             ' function returns 3.
+                            If intSubIndex >= intCount Then Exit For
                             Select Case source.EditFlag
                                 Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered, _
