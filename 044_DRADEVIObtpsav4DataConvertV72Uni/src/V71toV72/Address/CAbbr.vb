@@ -66,10 +66,9 @@ Namespace V71toV72.Address
             'get changed data index of destList
             With destList
                 'return count
-                If intStartIndex >= (.Count - 1) Then
-                    ' Taken when intStartIndex is at or past the last index, so a start on the
-                    ' final entry also returns 0 without checking it. For example, with 5 entries
-                    ' a start index of 4 returns 0.
+                If intStartIndex > (.Count - 1) Then
+                    ' Taken when intStartIndex is past the last index, so there is no entry to
+                    ' check. For example, with 5 entries a start index of 5 returns 0.
                     Return 0
                 End If
                 ' Collects the indices of entries flagged Add or Edit in ascending order. The
@@ -97,11 +96,11 @@ Namespace V71toV72.Address
                         If Not IsEnableSendMode(sourceItem) Then
                             Continue For
                         End If
-                        ' Each qualifying source entry takes the next changed slot. If there are
-                        ' more qualifying entries than slots, indexing past
-                        ' intChangedDataIndexList throws IndexOutOfRangeException. The slot object
+                        ' Each qualifying source entry takes the next changed slot; once the slots
+                        ' run out, the remaining entries are not written. The slot object
                         ' is overwritten in place, including its EditFlag, which becomes the
                         ' mapped source flag.
+                        If intPosCount >= intPickCount Then Exit For
                         ConvertItem(sourceItem, destList.Item(intChangedDataIndexList(intPosCount)))
                         intPosCount = intPosCount + 1
                 End Select
