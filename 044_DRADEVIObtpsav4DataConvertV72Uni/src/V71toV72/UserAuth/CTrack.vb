@@ -54,9 +54,9 @@ Public Class CTrack
         Dim i As Integer
 
         With destList
-            ' Nothing happens unless at least two destination items lie at or after intStartIndex.
+            ' Nothing happens unless at least one destination item lies at or after intStartIndex.
             ' In that case the function returns 0.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 For i = intStartIndex To .Count - 1
 
                     Select Case .Item(i).EditFlag
@@ -80,9 +80,9 @@ Public Class CTrack
                         Select Case source.EditFlag
                             Case V71Enum.EEditFlag.Registered, V71Enum.EEditFlag.Modified, V71Enum.EEditFlag.Deleted
 
-                                ' There must be at least as many slots as source items flagged
-                                ' None, Edit or Delete. Otherwise intIndex is read past its end
-                                ' and raises IndexOutOfRangeException.
+                                ' Once every slot is filled, the remaining source items are not
+                                ' written.
+                                If intNewItemCount >= intCount Then Exit For
                                 ConvertItem(source, .Item(intIndex(intNewItemCount)), IsMonochrome)
 
                                 intNewItemCount += 1
