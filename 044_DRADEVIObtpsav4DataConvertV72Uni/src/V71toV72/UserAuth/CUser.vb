@@ -68,6 +68,7 @@ Namespace V71toV72.UserAuth
 								' filled in.
 								ConvertItem(item, destList(intIndexArray(intTargetCount)), oAppOption, IsMonochrome)
 								intTargetCount += 1
+								If (intTargetCount >= intAddCount) Then Exit For
 						End Select
 					Next
 				End If
