@@ -64,6 +64,9 @@ Namespace V72toV30.UserAuth
                             ' order. The first such item goes to arr(0), the next to arr(1), and
                             ' so on. Items with other flags are skipped and use no slot.
                             Case CDefV72.EEditFlag.Appended, CDefV72.EEditFlag.Registered, CDefV72.EEditFlag.Modified
+                                If index >= intLenth Then
+                                    Exit For
+                                End If
                                 'Call ConvertItem() Method
                                 ConvertItem(item, destList.Item(arr(index)))
                                 'Increase index by 1 unit
