@@ -47,9 +47,9 @@ Namespace V72toV30.UserAuth
 			Dim tmpDCArrayCount As Integer = 0
 			Dim sourceArray As Integer = 0
 			With destList
-				' The scan runs only when intStartIndex is below Count - 1. Otherwise nothing is
+				' The scan runs only when intStartIndex is below Count. Otherwise nothing is
 				' written and 0 is returned.
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex < .Count Then
 					For i As Integer = intStartIndex To .Count - 1
 						'新規IDは除外
 						Select Case .Item(i).EditFlag
@@ -67,12 +67,14 @@ Namespace V72toV30.UserAuth
 						For Each tmpUserInfo_1 As DRADEVIO.bt.psa.v4.DataObjectV72.Device.UserAuth.CUserInfo In sourceList
 							Select Case tmpUserInfo_1.EditFlag
 								' Source items flagged None, Update or Remove each take the next
-								' target slot. Items with other flags are skipped and use no slot.
+								' target slot until the slots run out. Items with other flags are
+								' skipped and use no slot.
 								Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
 									' Pairing is by position: the n-th qualifying source item
 									' overwrites the dest item at the n-th collected index. Both
 									' lists must therefore hold the existing users in the same
 									' order.
+									If sourceArray >= tmpDCArrayCount Then Exit For
 									ConvertItem(tmpUserInfo_1, .Item(destArray(sourceArray)), oAppOption)
 									sourceArray += 1
 								Case Else
