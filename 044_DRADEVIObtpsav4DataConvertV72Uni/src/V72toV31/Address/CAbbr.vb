@@ -43,8 +43,8 @@ Namespace V72toV31.Address
             Dim jnt As Integer = 0
             With destList
                 ' Slots are collected only from intStartIndex to the end of destList; when
-                ' intStartIndex is Count - 1 or more, nothing is collected and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' intStartIndex is Count or more, nothing is collected and 0 is returned.
+                If intStartIndex < .Count Then
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case V31.Common.CEnumDefine.EEditFlag.Registered, _
@@ -65,7 +65,7 @@ Namespace V72toV31.Address
                                 Case V72.Common.CEnumDefine.EEditFlag.Registered, _
                                      V72.Common.CEnumDefine.EEditFlag.Modified, _
                                      V72.Common.CEnumDefine.EEditFlag.Appended
-                                    If (IsEnableSendMode(source)) Then
+                                    If (IsEnableSendMode(source)) AndAlso jnt < cnt Then
                                         ' The slot is not Nothing, so ConvertItem overwrites the
                                         ' existing V31 entry in place instead of adding a new one.
                                         ConvertItem(source, .Item(index(jnt)))
