@@ -25,9 +25,9 @@ Namespace V72toV31.UserAuth
             Dim count As Integer = 0
             Dim i As Integer = 0
             With destList
-                ' Runs only when intStartIndex is below the last index. When it is the last index
-                ' or beyond, nothing is written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Runs only when intStartIndex is at or below the last index. When it is beyond
+                ' the last index, nothing is written and 0 is returned.
+                If intStartIndex <= .Count - 1 Then
                     For n As Integer = intStartIndex To .Count - 1
                         Select Case .Item(n).EditFlag
                             Case psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -49,8 +49,9 @@ Namespace V72toV31.UserAuth
                                      psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Pairing is by position: the i-th source flagged NoEdt, Add
                                     ' or Delete overwrites the i-th destination item flagged
-                                    ' Update or Delete. More such sources than collected indexes
-                                    ' raises IndexOutOfRangeException.
+                                    ' Update or Delete. Sources left over once the collected indexes
+                                    ' run out are not written.
+                                    If i >= count Then Exit For
                                     ConvertItem(source, .Item(indexes(i)))
                                     i = i + 1
                             End Select
