@@ -45,9 +45,9 @@ Namespace V72toV31.UserAuth
             Dim index As Integer
 
             With destList
-                ' Slots are scanned only when intStartIndex is below the last index. With Count =
-                ' 5 and intStartIndex = 4 (or more), nothing is moved and 0 is returned.
-                If intStartIndex < (.Count - 1) Then
+                ' Slots are scanned only when intStartIndex is not past the last index. With Count =
+                ' 5 and intStartIndex = 5 (or more), nothing is moved and 0 is returned.
+                If intStartIndex <= (.Count - 1) Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -73,10 +73,9 @@ Namespace V72toV31.UserAuth
                                      v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' Each source item is written into the existing destination
-                                    ' item in place, taking the slots in ascending order. There
-                                    ' must be no more NONE/ADD/UPDATE sources than collected
-                                    ' slots, or intMoveIndex(index) goes past the end of the
-                                    ' array.
+                                    ' item in place, taking the slots in ascending order. Sources
+                                    ' left over once the slots run out are not written.
+                                    If index >= count Then Exit For
                                     Call ConvertItem(oSourceData, .Item(intMoveIndex(index)), oAppOption)
                                     index += 1
                                 Case Else
