@@ -24,7 +24,7 @@ Namespace V72toV32.UserAuth
                 ' Only Added or Modified entries at or after intStartIndex are update slots, and
                 ' their positions are kept in order so they can be paired one by one with the
                 ' source items.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case CommonV32.CEnumDefine.EEditFlag.Appended, CommonV32.CEnumDefine.EEditFlag.Modified
@@ -42,6 +42,7 @@ Namespace V72toV32.UserAuth
                                 Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotEdited, _
                                      DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Added, _
                                      DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If sourceIndex >= index Then Exit For
                                     ConvertItem(sourceItem, .Item(indexes(sourceIndex)))
                                     sourceIndex += 1
                             End Select
