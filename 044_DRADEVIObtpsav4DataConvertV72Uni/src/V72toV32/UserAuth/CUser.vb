@@ -62,7 +62,7 @@ Namespace V72toV32.UserAuth
       With destList
         ' Exit Function here gives 0, the Integer default, which tells the caller that nothing was
         ' moved.
-        If intStartIndex >= .Count - 1 Then Exit Function
+        If intStartIndex > .Count - 1 Then Exit Function
         For intfor As Integer = intStartIndex To .Count - 1
           Select Case .Item(intfor).EditFlag
             Case UnityObj32.Device.Common.CEnumDefine.EEditFlag.Modified, UnityObj32.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -87,6 +87,7 @@ Namespace V72toV32.UserAuth
             Case Unity.CEnumDefine.EEditFlag.Appended, Unity.CEnumDefine.EEditFlag.UnChanged, Unity.CEnumDefine.EEditFlag.Registered
               ' The entry is converted in place, so the existing target object is changed rather
               ' than replaced.
+              If intMoveItemCtr >= intEditIndexCount Then Exit For
               ConvertItem(item, destList(intEditIndex(intMoveItemCtr)), oAppOption)
               intMoveItemCtr += 1
           End Select
