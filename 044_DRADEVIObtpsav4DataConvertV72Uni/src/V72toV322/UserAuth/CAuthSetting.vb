@@ -185,18 +185,18 @@ Namespace V72toV322.UserAuth
                             End If
 
                             ' These assignments overwrite the IsPrint values copied from BwPrint
-                            ' and ColorPrint above. If any of print, print-send or copy is "All"
-                            ' or "BlackOnly", both flags become True. For example, "Off",
-                            ' "BlackOnly", "Off" gives ColorPrint True and BwPrint True, while
-                            ' "Off", "Off", "Off" gives ColorPrint True and BwPrint False.
+                            ' and ColorPrint above. If any of print, print-send or copy is "All",
+                            ' both flags become True; otherwise "BlackOnly" enables BwPrint only.
+                            ' For example, "Off", "BlackOnly", "Off" gives ColorPrint False and
+                            ' BwPrint True, while "Off", "Off", "Off" gives both False.
                             If .EnablePrint2 = "All" OrElse .EnablePrintSend2 = "All" OrElse .EnableCopy2 = "All" Then
                                 dest.PublicUserSetting.ColorPrint.IsPrint = True
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
                             ElseIf .EnablePrint2 = "BlackOnly" OrElse .EnablePrintSend2 = "BlackOnly" OrElse .EnableCopy2 = "BlackOnly" Then
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
                             Else
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = False
                             End If
 
