@@ -43,6 +43,7 @@ Namespace V72toV322.UserAuth
                                 ' so the first such source lands at the lowest index. Sources with
                                 ' other flags are skipped and use no slot.
                                 Case 0, 1, 3                'ADD、EDIT_SEND_REQUEST、EDIT_DELETED
+                                    If intMoveCount >= intOverWriteCount Then Exit For
                                     ' The existing destination object is changed in place, so
                                     ' other holders of that reference see the new values.
                                     CTrack.ConvertItem(source, .Item(intOverWriteIndex(intMoveCount)))
