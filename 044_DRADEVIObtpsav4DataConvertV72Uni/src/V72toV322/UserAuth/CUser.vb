@@ -52,9 +52,9 @@ Public Class CUser
     Dim intChangedIndexCount As Integer = 0
 
     With destList
-      ' Nothing is written when intStartIndex is at or past the last index of destList, and the
+      ' Nothing is written when intStartIndex is past the last index of destList, and the
       ' method then returns 0.
-      If intStartIndex < (.Count - 1) Then
+      If intStartIndex <= (.Count - 1) Then
 
         ' Collects, in order, the indexes of dest items flagged Add or Update. These are the only
         ' positions the source items are written to.
@@ -79,8 +79,9 @@ Public Class CUser
                    DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                 ' Items are matched by position, not by key: the nth source item flagged None, Add
                 ' or Update overwrites the nth changed dest item. For example, if the changed dest
-                ' indexes are 3 and 5, the first two such source items go to 3 and 5. The source
-                ' must not hold more such items than intChangedIndex has slots.
+                ' indexes are 3 and 5, the first two such source items go to 3 and 5. Items left
+                ' over once intChangedIndex runs out are not written.
+                If intChangedIndexCount >= intChangedCount Then Exit For
                 ConvertItem(sourceItem, .Item(intChangedIndex(intChangedIndexCount)), oAppOption)
                 intChangedIndexCount = intChangedIndexCount + 1
             End Select
