@@ -29,9 +29,9 @@ Namespace V72toV34.UserAuth
             Dim iIndex As Integer = 0
 
             With destList
-                ' Runs only when intStartIndex is below the last index of destList; otherwise
+                ' Runs only when intStartIndex is at or below the last index of destList; otherwise
                 ' nothing is changed and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     '変更対象件数を絞る
                     For intIndex As Integer = intStartIndex To .Count - 1
                         ' Collects, in ascending order, the positions of entries flagged 2 or 4;
@@ -51,13 +51,14 @@ Namespace V72toV34.UserAuth
 
                     If intModifyAcceptNo > 0 Then
                         ' Pairs sources and slots in order: the nth source flagged 0, 1 or 3
-                        ' overwrites the nth collected slot. Each such source needs a collected
-                        ' slot; sources with other flags are skipped and use none.
+                        ' overwrites the nth collected slot; sources left over once the slots run
+                        ' out, and sources with other flags, are skipped.
                         For Each source As DataObjectV72.Device.UserAuth.CTrackInfo In sourceList
                             Select Case source.EditFlag
                                 Case 0, 1, 3
                                     ' The returned object is not needed because the existing entry
                                     ' is updated in place.
+                                    If iIndex >= intModifyAcceptNo Then Exit For
                                     ConvertItem(source, .Item(ModifyIndex(iIndex)))
                                     iIndex += 1
                                 Case Else
