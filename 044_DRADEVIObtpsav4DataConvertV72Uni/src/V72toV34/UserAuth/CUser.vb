@@ -25,9 +25,9 @@ Namespace V72toV34.UserAuth
             Dim count As Integer = 0
             Dim targetList As DataObjectV34.Device.UserAuth.CUserInfoCollection
             targetList = destList
-            ' The test is strictly below Count - 1. With Count = 5, a start of 4 moves nothing and
-            ' the function returns 0.
-            If intStartIndex < targetList.Count - 1 Then
+            ' The test includes the last position Count - 1. With Count = 5, a start of 4 still
+            ' examines that last entry.
+            If intStartIndex <= targetList.Count - 1 Then
                 For index As Integer = intStartIndex To targetList.Count - 1
                     Select Case targetList(index).EditFlag
                         Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -44,9 +44,10 @@ Namespace V72toV34.UserAuth
 
                         ' Source items are paired with the collected positions by order only. The
                         ' n-th NoChange, Added or Changed source item overwrites the entry at
-                        ' moveIndex(n), so the count of such items must not exceed moveCount.
+                        ' moveIndex(n); items beyond moveCount are not written.
                         Select Case userInfo.EditFlag
                             Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Added, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Changed
+                                If count >= moveCount Then Exit For
                                 ConvertItem(userInfo, targetList.Item(moveIndex(count)), oAppOption)
                                 count += 1
                         End Select
