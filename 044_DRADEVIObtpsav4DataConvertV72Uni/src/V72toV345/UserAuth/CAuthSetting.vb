@@ -202,7 +202,8 @@ Namespace V72toV345.UserAuth
                             End If
 
                             ' These flags overwrite the IsPrint values copied above.
-                            ' ColorPrint.IsPrint always ends True. BwPrint.IsPrint is True only if
+                            ' ColorPrint.IsPrint is True only if print, print-send or copy is
+                            ' "All". BwPrint.IsPrint is True only if
                             ' print, print-send or copy is "All" or "BlackOnly". Example: print
                             ' "Off", print-send "Off", copy "BlackOnly" gives BwPrint.IsPrint
                             ' True. If all three are "Off", it is False.
@@ -210,10 +211,10 @@ Namespace V72toV345.UserAuth
                                 dest.PublicUserSetting.ColorPrint.IsPrint = True
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
                             ElseIf ((.EnablePrint2 = "BlackOnly") OrElse (.EnablePrintSend2 = "BlackOnly") OrElse (.EnableCopy2 = "BlackOnly")) Then
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
                             Else
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = False
                             End If
 
