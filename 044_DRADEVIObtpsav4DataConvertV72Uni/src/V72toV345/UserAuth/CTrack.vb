@@ -21,7 +21,7 @@ Public Class CTrack
 
         With destList
 
-            If (intStartIndex >= .Count - 1) Then
+            If (intStartIndex >= .Count) Then
                 Return intConvertCount
             End If
 
@@ -42,8 +42,8 @@ Public Class CTrack
             End If
 
             ' Each source item flagged None, Add or Update overwrites the next collected
-            ' destination entry in order; other flags take no slot. The count of such source items
-            ' must not exceed the collected entries, or indexing arrIndexList throws. Example:
+            ' destination entry in order; other flags take no slot. Source items left over once the
+            ' collected entries run out are not written. Example:
             ' start 2, destination flags [Add, None, Update, None, Add] give indices [2, 4];
             ' source flags [None, Delete, Update] write source 0 into entry 2 and source 2 into
             ' entry 4, returning 2.
@@ -52,6 +52,7 @@ Public Class CTrack
                     Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
                             DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
                             DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                        If intConvertCount >= intNextIndexCount Then Exit For
                         ConvertItem(item, destList.Item(arrIndexList(intConvertCount)))
                         intConvertCount = intConvertCount + 1
                 End Select
