@@ -31,7 +31,7 @@ Namespace V72toV345.UserAuth
             Dim index As Integer = 0
 
             With destList
-                If intStartIndex >= .Count - 1 Then Exit Function
+                If intStartIndex > .Count - 1 Then Exit Function
 
                 ' Collects, in order, the positions from intStartIndex on whose flag is Add or
                 ' Edit. For example, flags Add, Delete, Edit starting at position 5 give positions
@@ -53,6 +53,7 @@ Namespace V72toV345.UserAuth
                     For Each sourceData In sourceList
                         Select Case sourceData.EditFlag
                             Case V72.Device.Common.CEnumDefine.EEditFlag.Appended, V72.Device.Common.CEnumDefine.EEditFlag.Modified, V72.Device.Common.CEnumDefine.EEditFlag.Registered
+                                If index >= max Then Exit For
                                 ConvertItem(sourceData, .Item(destDataIndex(index)), oAppOption)
                                 index = index + 1
                         End Select
