@@ -41,9 +41,9 @@ Public Class CTrack
 
         ' 上書きすべきアイテムのインデックスを取得
         With destList
-            ' Runs only when the start index is before the last destination item. Otherwise
+            ' Runs only when the start index is within the destination items. Otherwise
             ' nothing is overwritten and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For i As Integer = intStartIndex To .Count - 1
                     ' Collects, in order, the indexes of destination items flagged Add or Update.
                     ' These are the only slots that source items are written into.
@@ -64,6 +64,7 @@ Public Class CTrack
                                 ' Source items flagged Add, Update or No fill the collected slots
                                 ' one by one in source order. Items with any other flag are
                                 ' skipped and take no slot.
+                                If intIndex >= intSubCount Then Exit For
                                 ConvertItem(sourceItem, .Item(arrSub(intIndex)))
                                 intIndex += 1
                         End Select
