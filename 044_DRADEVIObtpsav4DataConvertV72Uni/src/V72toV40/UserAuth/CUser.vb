@@ -71,7 +71,7 @@ Namespace V72toV40.UserAuth
                 ' EditとDeleteフラグ立ちIndexの取得 ①
                 ' (DBへExecuteしてもIndexが変更されないのは All or Nothing であるから)
                 Dim intCountOld As Integer = 0     ' EditとDeleteフラグが立つ件数
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     ' Records, in ascending order, the destination indexes from intStartIndex
                     ' onward whose flag is Edit or Delete; other entries are passed over and keep
                     ' their values.
@@ -106,11 +106,11 @@ Namespace V72toV40.UserAuth
                                  DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The nth source item flagged None, Edit or Delete is written into
                                 ' the nth recorded destination index, so both sides must list
-                                ' these records in the same order. If there are more such source
-                                ' items than recorded indexes, arrDestIndex(intCount) throws
-                                ' IndexOutOfRangeException. Example: start 2, destination Edit at
+                                ' these records in the same order. Items left over when the indexes
+                                ' run out are not written. Example: start 2, destination Edit at
                                 ' 3 and Delete at 5, source flags None, other, Edit: source 0 goes
                                 ' to 3, source 2 goes to 5, and 2 is returned.
+                                If intCount >= intCountOld Then Exit For
                                 ConvertItem(item, .Item(arrDestIndex(intCount)), oAppOption)
                                 intCount += 1
 
