@@ -37,9 +37,9 @@ Namespace V72toV401.UserAuth
 
             With destList
 
-                ' Rows are scanned only when at least two rows exist from intStartIndex onward.
+                ' Rows are scanned only when at least one row exists from intStartIndex onward.
                 ' Otherwise nothing is converted and 0 is returned.
-                If (intStartIndex < (.Count() - 1)) Then
+                If (intStartIndex <= (.Count() - 1)) Then
 
                     ' 先頭行から新規で追加された行をリストアップ
                     For i = intStartIndex To (.Count() - 1)
@@ -60,11 +60,12 @@ Namespace V72toV401.UserAuth
                     ' リストアップされた行がある場合に変換を行う
                     If (intCurrIndexCount > 0) Then
                         ' Source rows flagged ADD, MOD or NONE are paired by position with the
-                        ' collected destination rows. The source must not hold more such rows than
-                        ' were collected.
+                        ' collected destination rows. Rows left over once the collected rows run out
+                        ' are not written.
                         For Each trackInfo As ObjV72.Device.UserAuth.CTrackInfo In sourceList
                             Select Case trackInfo.EditFlag
                                 Case ObjV72.Device.Common.CEnumDefine.EEditFlag.Appended, ObjV72.Device.Common.CEnumDefine.EEditFlag.Modified, ObjV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                                    If intDestIndex >= intCurrIndexCount Then Exit For
                                     ConvertItem(trackInfo, .Item(intCurrIndexList(intDestIndex)))
                                     intDestIndex += 1
                                 Case Else
