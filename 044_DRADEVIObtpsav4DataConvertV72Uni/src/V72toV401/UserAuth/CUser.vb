@@ -54,10 +54,10 @@ Public Class CUser
 
         Dim destCollection As CUserInfoCollection
         destCollection = destList
-        ' The block runs only when the start index is below Count - 1. Otherwise 0 is returned and
-        ' nothing is moved. For example, with 5 items, a start of 3 runs and a start of 4 returns
+        ' The block runs only when the start index is below Count. Otherwise 0 is returned and
+        ' nothing is moved. For example, with 5 items, a start of 4 runs and a start of 5 returns
         ' 0.
-        If intStartIndex < destCollection.Count - 1 Then
+        If intStartIndex < destCollection.Count Then
             ' This collects, in order, the indexes of destination items from the start index on
             ' whose EditFlag is 2 or 4. These are the slots that source items may overwrite.
             For intLoopCnt = intStartIndex To destCollection.Count - 1
@@ -70,11 +70,13 @@ Public Class CUser
             Next
 
             If 0 < intCnt Then
-                ' Each source item with EditFlag 0, 1 or 3 fills the next collected slot in order.
+                ' Each source item with EditFlag 0, 1 or 3 fills the next collected slot in order,
+                ' until the collected slots run out.
                 ' Source items with other flags are skipped and use no slot.
                 For Each source As SrcUserAuth.CUserInfo In sourceList
                     Select Case source.EditFlag
                         Case 0, 1, 3
+                            If intWorkCount >= intCnt Then Exit For
                             ' The existing destination object is filled in place, so the return
                             ' value is not needed.
                             ConvertItem(source, destCollection(intIndex(intWorkCount)), oAppOption)
