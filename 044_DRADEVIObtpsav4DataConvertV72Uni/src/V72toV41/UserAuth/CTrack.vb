@@ -23,9 +23,9 @@ Namespace V72toV41.UserAuth
             Dim intIndex As Integer = 0
             Dim i As Integer = 0
 
-            ' Returns 0 and changes nothing unless intStartIndex is below Count - 1, so a start at
-            ' the last slot or beyond writes no entries.
-            If intStartIndex < destList.Count - 1 Then
+            ' Returns 0 and changes nothing unless intStartIndex is at most Count - 1, so a start
+            ' beyond the last slot writes no entries.
+            If intStartIndex <= destList.Count - 1 Then
                 With destList
                     ' Collects, in list order, the indexes of slots from intStartIndex on that are
                     ' marked Delete or Modify; these are the slots that get overwritten.
@@ -44,12 +44,12 @@ Namespace V72toV41.UserAuth
                         For Each PrintTime As DataObjectV72.Device.UserAuth.CTrackInfo In sourceList
                             Select Case PrintTime.EditFlag
                                 ' Only source entries flagged Nothing, Add or Renew are written;
-                                ' others are skipped and use no slot. There must be at least as
-                                ' many collected slots as such entries, or arrOldIndex is indexed
-                                ' past its end and throws.
+                                ' others are skipped and use no slot. Entries left over once the
+                                ' collected slots run out are not written.
                                 Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' The existing destination object is updated in place, so the
                                     ' list keeps the same object at that index.
+                                    If intIndex >= arrOldIndex.Length Then Exit For
                                     CTrack.ConvertItem(PrintTime, .Item(arrOldIndex(intIndex)))
                                     intIndex = intIndex + 1
                             End Select
