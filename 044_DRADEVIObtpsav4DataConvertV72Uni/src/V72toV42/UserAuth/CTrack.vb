@@ -89,6 +89,7 @@ Namespace V72toV42.UserAuth
                                      V72.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The existing destination object is updated in place, so
                                     ' other references to it see the new values.
+                                    If intAddCnt >= intModCnt Then Exit For
                                     CTrack.ConvertItem(sourceItem, .Item(arrModFlgIdxList(intAddCnt)))
                                     intAddCnt = intAddCnt + 1
                             End Select
