@@ -40,7 +40,7 @@ Namespace V72toV42.UserAuth
             Dim intSettingCNT As Integer = 0 ' 新規登録＆編集(コピーor作成）IDをカウントする
             Dim intChgStandByCNT As Integer = 0
             ' ユーザー情報数分ループ
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Collects, in ascending order, the indexes of destination entries whose edit flag
                 ' is 2 or 4. Only these slots are overwritten; all other entries stay as they are.
                 For intUserCNT As Integer = intStartIndex To destList.Count - 1
@@ -61,9 +61,9 @@ Namespace V72toV42.UserAuth
                             Case CType(0, DataObjectV72.Device.Common.CEnumDefine.EEditFlag), _
                                                       CType(1, DataObjectV72.Device.Common.CEnumDefine.EEditFlag), CType(3, DataObjectV72.Device.Common.CEnumDefine.EEditFlag)
                                 ' Pairing is by position: the n-th source entry with flag 0, 1 or
-                                ' 3 fills the n-th pending destination slot. The source must not
-                                ' hold more such entries than there are collected slots, because
-                                ' intUserIndex has exactly intSettingCNT elements.
+                                ' 3 fills the n-th pending destination slot. Entries left over once
+                                ' the intSettingCNT collected slots are filled are not written.
+                                If intChgStandByCNT >= intSettingCNT Then Exit For
                                 ConvertItem(sourceIndex, destList(intUserIndex(intChgStandByCNT)), oAppOption)
                                 intChgStandByCNT = intChgStandByCNT + 1
                         End Select
