@@ -168,10 +168,9 @@ Namespace V72toV421.UserAuth
                     End With
                     ' This is the same override as for the server setting: the string fields win
                     ' over the booleans copied just above. The print flags copied from source are
-                    ' then overwritten as well. Colour printing ends up enabled in every branch.
-                    ' Black-and-white printing is disabled only when none of Print, PrintSend and
-                    ' Copy is "All" or "BlackOnly". For example, all three "Off" gives colour True
-                    ' and black-and-white False.
+                    ' then overwritten as well. Colour printing is enabled only when one of Print,
+                    ' PrintSend and Copy is "All"; black-and-white printing also when one is
+                    ' "BlackOnly". For example, all three "Off" gives both False.
                     With source.PublicUserSetting.FunctionLimit
                         If .EnablePrint2 = "Off" Then
                             dest.PublicUserSetting.FunctionLimit.IsEnablePrint = False
@@ -211,10 +210,10 @@ Namespace V72toV421.UserAuth
                             dest.PublicUserSetting.ColorPrint.IsPrint = True
                             dest.PublicUserSetting.BwPrint.IsPrint = True
                         ElseIf .EnablePrint2 = "BlackOnly" OrElse .EnablePrintSend2 = "BlackOnly" OrElse .EnableCopy2 = "BlackOnly" Then
-                            dest.PublicUserSetting.ColorPrint.IsPrint = True
+                            dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = True
                         Else
-                            dest.PublicUserSetting.ColorPrint.IsPrint = True
+                            dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = False
                         End If
 
