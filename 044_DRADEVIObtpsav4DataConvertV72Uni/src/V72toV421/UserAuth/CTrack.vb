@@ -46,9 +46,9 @@ Namespace V72toV421.UserAuth
             Dim changedCount As Integer = 0
             Dim moveCount As Integer = 0
 
-            ' The scan runs only when intStartIndex is below the last index of destList. A start
-            ' at the last entry or beyond moves nothing and returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            ' The scan runs only when intStartIndex is at or below the last index of destList. A
+            ' start beyond the last entry moves nothing and returns 0.
+            If intStartIndex <= destList.Count - 1 Then
                 Dim tmpIndex As Integer = 0
                 For tmpIndex = intStartIndex To destList.Count - 1
                     Select Case destList(tmpIndex).EditFlag
@@ -67,9 +67,9 @@ Namespace V72toV421.UserAuth
                                  DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                  DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Items are paired by order: the nth ADD/DELETE/MODIFY source item
-                                ' overwrites the nth changed destList entry in place. sourceList
-                                ' must hold no more such items than changedCount, or
-                                ' changedIndex(moveCount) is out of range.
+                                ' overwrites the nth changed destList entry in place. Items left
+                                ' over once changedCount entries are filled are not written.
+                                If moveCount >= changedCount Then Exit For
                                 ConvertItem(item, destList(changedIndex(moveCount)))
                                 moveCount += 1
                         End Select
