@@ -80,6 +80,9 @@ Namespace V72toV422.UserAuth
                                  DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
                                 'Update data
+                                If intUpdateItemCount >= intModifyCount Then
+                                    Exit For
+                                End If
                                 ConvertItem(item, .Item(lstIntModifyIndex(intUpdateItemCount)))
                                 intUpdateItemCount = intUpdateItemCount + 1
                             Case Else
