@@ -35,7 +35,7 @@ Public Class CUser
         Dim intIndex As Integer = 0 'コレクションSourceの個数確認用
         Dim intDestIndex As Integer  'コレクションDestのインデックス用
         With destList
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
                 ' 更新状態に応じてDestのインデックスを処理する
                 For intDestIndex = intStartIndex To .Count - 1
                     Select Case .Item(intDestIndex).EditFlag
@@ -62,6 +62,7 @@ Public Class CUser
                             Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If intIndex >= intAryIndex Then Exit For
                                 ' ADD START 2016/06/13 LANDISK連番対応
                                 ConvertItem(oSource, .Item(aryIndex(intIndex)), oAppOption)
                                 ' ADD END 2016/06/13 LANDISK連番対応
