@@ -45,10 +45,10 @@ Namespace V72toV50.UserAuth
 
 
             toList = destList
-            ' Runs only when intStartIndex is below the last index. For example, with Count 5, a
-            ' start of 3 scans items 3 and 4, while a start of 4 or more returns 0 without
+            ' Runs only when intStartIndex is at or below the last index. For example, with Count 5, a
+            ' start of 3 scans items 3 and 4, while a start of 5 or more returns 0 without
             ' touching anything.
-            If intStartIndex < toList.Count - 1 Then
+            If intStartIndex <= toList.Count - 1 Then
                 For i = intStartIndex To toList.Count - 1
                     Select Case toList.Item(i).EditFlag
                         Case V50Device.Common.CEnumDefine.EEditFlag.Modified, V50Device.Common.CEnumDefine.EEditFlag.Registered
@@ -63,13 +63,14 @@ Namespace V72toV50.UserAuth
 
                 If srcCount > 0 Then
                     ' Pairing is by order alone: the n-th source item flagged None, Update or
-                    ' Duplication overwrites the n-th recorded slot. There must be no more such
-                    ' source items than recorded slots.
+                    ' Duplication overwrites the n-th recorded slot. Source items left over once
+                    ' the recorded slots run out are not written.
                     For Each prmSource In sourceList
                         Select Case prmSource.EditFlag
                             Case V72Device.Common.CEnumDefine.EEditFlag.Registered, V72Device.Common.CEnumDefine.EEditFlag.Modified, V72Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Passing the existing destination item makes ConvertItem update
                                 ' it in place, so the returned reference is not needed here.
+                                If listIndex >= srcCount Then Exit For
                                 ConvertItem(prmSource, toList.Item(indexList(listIndex)), oAppOption, IsMonochrome)
                                 listIndex = listIndex + 1
                         End Select
