@@ -86,8 +86,8 @@ Namespace V72toV51.UserAuth
                V72.Device.Common.CEnumDefine.EEditFlag.Modified, _
                V72.Device.Common.CEnumDefine.EEditFlag.Registered
 
-            ' There must be no more qualifying source entries than slots, or arrIndex is indexed
-            ' past its end and throws.
+            ' Once every slot has been filled, the remaining source entries are not moved.
+            If itemCount >= arrCount Then Exit For
             ConvertItem(infoSource, destList(arrIndex(itemCount)), oAppOption, IsMonochrome)
             itemCount = itemCount + 1
           Case Else
