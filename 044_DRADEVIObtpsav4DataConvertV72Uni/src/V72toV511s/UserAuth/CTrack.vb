@@ -35,9 +35,9 @@ Public Class CTrack
         Dim intArrow() As Integer = Nothing
         Dim intArrowCount As Integer = 0
         Dim intSourceCount As Integer = 0
-        ' Nothing is scanned unless intStartIndex is below the last index. With 5 entries, a start
-        ' of 4 or more returns 0.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is scanned unless intStartIndex is at or below the last index. With 5 entries, a
+        ' start of 5 or more returns 0.
+        If intStartIndex <= destList.Count - 1 Then
             For i As Integer = intStartIndex To destList.Count - 1
                 Select Case destList.Item(i).EditFlag
                     Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -57,9 +57,9 @@ Public Class CTrack
                         Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, _
                              DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                              DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
-                            ' Each qualifying source needs its own recorded slot. If there are
-                            ' more qualifying sources than slots, intArrow is indexed past its
-                            ' end.
+                            ' Each qualifying source takes its own recorded slot; sources left
+                            ' over once the slots run out are not written.
+                            If intSourceCount >= intArrowCount Then Exit For
                             ConvertItem(source, destList(intArrow(intSourceCount)))
                             intSourceCount += 1
                     End Select
