@@ -40,9 +40,9 @@ Namespace V72toV511s.UserAuth
             Dim iEditedCount As Integer = 0
             Dim j As Integer = 0
 
-            ' When intStartIndex is at or past the last destination index, nothing is converted
+            ' When intStartIndex is past the last destination index, nothing is converted
             ' and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
                         Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -56,8 +56,8 @@ Namespace V72toV511s.UserAuth
                 Next
 
                 If iEditedCount > 0 Then
-                    ' The number of qualifying source entries must not exceed iEditedCount, since
-                    ' each one takes the next recorded slot.
+                    ' Each qualifying source entry takes the next recorded slot; entries left over
+                    ' once iEditedCount slots are filled are not written.
                     For Each item In sourceList
                         Select Case item.EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified _
@@ -65,6 +65,7 @@ Namespace V72toV511s.UserAuth
                                 , DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edited
                                 ' Converting into an existing entry replaces its AuthUserSetting
                                 ' and AuthCounter with new objects rather than merging them.
+                                If j >= iEditedCount Then Exit For
                                 ConvertItem(item, destList(ListSoucedList(j)), oAppOption)
                                 j = j + 1
                         End Select
