@@ -36,9 +36,9 @@ Public Class CTrack
         Dim intIndex As Integer = 0
         Dim aryIndex() As Integer = Nothing
         With destList
-            ' Runs only when intStartIndex is at most Count - 2. Otherwise it returns 0 and
+            ' Runs only when intStartIndex is at most Count - 1. Otherwise it returns 0 and
             ' destList is left untouched.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For intFind = intStartIndex To .Count - 1
 
                     Select Case CType(.Item(intFind).EditFlag, Com.EEditFlag)
@@ -61,6 +61,7 @@ Public Class CTrack
                                  Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The destination object is overwritten in place, so the list
                                 ' keeps its count and order.
+                                If intIndex >= intPos Then Exit For
                                 ConvertItem(srcItem, .Item(aryIndex(intIndex)))
                                 intIndex += 1
                         End Select
