@@ -72,9 +72,9 @@ Namespace V72toV512s.UserAuth
 
             'ユーザー情報リストの作成
             oParam = destList
-            ' Nothing is merged unless at least two destination entries lie at or after
+            ' Nothing is merged unless at least one destination entry lies at or after
             ' intStartIndex. Otherwise the function returns 0 and destList is left untouched.
-            If intStartIndex < oParam.Count - 1 Then
+            If intStartIndex <= oParam.Count - 1 Then
                 ' Collects, in order, the positions of destination entries flagged Mod or Del.
                 ' Only those slots are overwritten. None and Add entries are kept as they are.
                 For intIndex = intStartIndex To oParam.Count - 1
@@ -104,6 +104,7 @@ Namespace V72toV512s.UserAuth
                                 ' The existing destination object is updated in place, so the
                                 ' return value is not needed. Its AuthUserSetting and counter
                                 ' lists are replaced rather than merged.
+                                If intSourceIndex >= intIndexCount Then Exit For
                                 ConvertItem(oUserInfo, oParam(aryIndex(intSourceIndex)), oAppOption)
                                 intSourceIndex += 1
 
