@@ -52,8 +52,8 @@ Namespace V72toV52.UserAuth
             Dim intCurrentSrcOffset As Integer = 0
 
             ' Only destination entries from intStartIndex onward are scanned. If intStartIndex is
-            ' at or past the last index, nothing is converted and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            ' past the last index, nothing is converted and 0 is returned.
+            If intStartIndex <= destList.Count - 1 Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case CType(destList.Item(i), V52.CTrackInfo).EditFlag
                         Case V52Common.CEnumDefine.EEditFlag.Appended, V52Common.CEnumDefine.EEditFlag.Modified
@@ -90,6 +90,7 @@ Namespace V72toV52.UserAuth
                             ' None, Replace, Add at indices 2 to 5, the slots are 2, 4 and 5, and
                             ' the first three qualifying sources are converted into those existing
                             ' objects.
+                            If intCurrentSrcOffset >= intReplaceNdx Then Exit For
                             ConvertItem(source, destList.Item(iSrcReplaceList(intCurrentSrcOffset)), oAppOption, IsMonochrome)
                             intCurrentSrcOffset += 1
                         Case Else
@@ -99,7 +100,7 @@ Namespace V72toV52.UserAuth
             End If
 
             ' Number of destination slots filled, which equals the number of source entries not
-            ' marked Delete.
+            ' marked Delete, up to the number of recorded slots.
             Return intCurrentSrcOffset
         End Function
 
