@@ -25,8 +25,8 @@ Namespace V72toV52.UserAuth
 		''' <summary>
 		''' Overwrites existing destination entries in place and returns how many were overwritten.
 		''' Pairing is by position: each source item flagged Add, Modify or Delete takes the next
-		''' destination slot flagged Modify or Delete, counting from intStartIndex. There must be at
-		''' least as many such slots as flagged source items.
+		''' destination slot flagged Modify or Delete, counting from intStartIndex. Flagged source
+		''' items left over once those slots run out are not written.
 		''' </summary>
 		Public Shared Function MoveCollection(ByVal sourceList As DataObjectV72.Device.UserAuth.CUserInfoCollection, _
 		  ByRef destList As DataObjectV52.Device.UserAuth.CUserInfoCollection, ByVal intStartIndex As Integer, ByVal oAppOption As CAppOption) As Integer
@@ -35,9 +35,9 @@ Namespace V72toV52.UserAuth
 			Dim targetArrayIndex As Integer = 0
 			Dim targetCounter As Integer = 0
 
-			' Nothing is overwritten and 0 is returned unless intStartIndex is below the last
-			' index. For example, with 5 entries the start index must be 3 or less.
-			If intStartIndex < ((destList.Count) - 1) Then
+			' Nothing is overwritten and 0 is returned unless intStartIndex is at or below the last
+			' index. For example, with 5 entries the start index must be 4 or less.
+			If intStartIndex <= ((destList.Count) - 1) Then
 				For intNum As Integer = intStartIndex To ((destList.Count) - 1)
 					Select Case destList(intNum).EditFlag
 						Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -52,6 +52,7 @@ Namespace V72toV52.UserAuth
 					For Each sourceItem In sourceList
 						Select Case sourceItem.EditFlag
 							Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+								If targetCounter >= targetArrayIndex Then Exit For
 								ConvertItem(sourceItem, destList.Item(targetArray(targetCounter)), oAppOption)
 								targetCounter += 1
 						End Select
