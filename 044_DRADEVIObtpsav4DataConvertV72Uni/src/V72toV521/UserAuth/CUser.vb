@@ -161,6 +161,7 @@ FINALLY_MOVE:
             Next
 
           End With
+        End If
 
           '[UserRefer]
           '[UserRefer]LevelSetting
@@ -182,7 +183,6 @@ FINALLY_MOVE:
               index += 1
             Loop Until index >= 21
           End With
-        End If
 
         '[EditFlag]
         .EditFlag = DRADEVIO.bt.psa.v4.DataConvertV72.UnityToUnity.V72toV521.Common.CCommon.GetEditFlag(source.EditFlag)
