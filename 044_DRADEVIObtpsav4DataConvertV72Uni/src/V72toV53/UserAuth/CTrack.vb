@@ -38,9 +38,9 @@ Namespace V72toV53.UserAuth
             'v18で追加されたメンバを検索. v18で新規追加されたメンバは最後の要素から「Addexist」.EditFlag
             'を反転した後、 「Replace」.EditFlagで上書きされている・・・ような配置になっていることを期待。
             With destList
-                ' The scan runs only when at least two entries lie at or after intStartIndex.
+                ' The scan runs only when at least one entry lies at or after intStartIndex.
                 ' Otherwise nothing is moved and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For index = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -64,8 +64,9 @@ Namespace V72toV53.UserAuth
                                 DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Each source entry flagged none, create or delete overwrites
                                     ' the next collected target, in order. Entries with any other
-                                    ' flag are skipped and use no target. More matching source
-                                    ' entries than targets throws IndexOutOfRangeException.
+                                    ' flag are skipped and use no target. Matching source entries
+                                    ' left over once the targets run out are not written.
+                                    If moveCount >= editFlagCount Then Exit For
                                     ConvertItem(info, .Item(editList(moveCount)), oAppOption, IsMonochrome)
                                     moveCount += 1
                             End Select
