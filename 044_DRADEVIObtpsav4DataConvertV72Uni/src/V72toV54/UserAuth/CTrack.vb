@@ -25,9 +25,9 @@ Public Class CTrack
         Dim intArrIndex As Integer = 0
         Dim intIndex As Integer = 0
         With destList
-            ' Slots are gathered only when intStartIndex is below the last index of destList.
+            ' Slots are gathered only when intStartIndex is at or below the last index of destList.
             ' Otherwise nothing is overwritten and 0 is returned.
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
                 For i As Integer = intStartIndex To (.Count - 1)
                     ' Only entries flagged ByDevice or Overwrite are reused, and their positions
                     ' are kept in order. For example, flags [None, ByDevice, Overwrite] scanned
@@ -49,6 +49,7 @@ Public Class CTrack
                                  DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The existing destination object is filled in place, so the
                                 ' return value is not needed.
+                                If intIndex >= intArrIndex Then Exit For
                                 ConvertItem(oSourceInfo, .Item(arrIndex(intIndex)), oAppOption, IsMonochrome)
                                 intIndex += 1
                         End Select
