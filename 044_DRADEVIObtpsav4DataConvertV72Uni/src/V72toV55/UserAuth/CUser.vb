@@ -46,9 +46,9 @@ Namespace V72toV55.UserAuth
       Dim intCnt As Integer = 0
 
       With destList
-        ' Runs only when intStartIndex is below Count - 1. Otherwise nothing is written and 0 is
+        ' Runs only when intStartIndex is at most Count - 1. Otherwise nothing is written and 0 is
         ' returned.
-        If (intStartIndex < (.Count - 1)) Then
+        If (intStartIndex <= (.Count - 1)) Then
           '終端より前の場合
           '追加対象の存在するインデックスを取得（未使用項目が対象）
           For i As Integer = intStartIndex To .Count - 1
@@ -67,14 +67,14 @@ Namespace V72toV55.UserAuth
 
             '移動した項目数
             For Each oSource As Maps.CUserInfo In sourceList
-              ' Only Add, Update and Delete sources use a slot; others are skipped. There must be
-              ' at least as many free slots as such sources, or intTargets(intCnt) runs past its
-              ' end and throws.
+              ' Only Add, Update and Delete sources use a slot; others are skipped. Such sources
+              ' left over once the free slots run out are not written.
               Select Case oSource.EditFlag
                   Case MapsEnum.EEditFlag.Appended, MapsEnum.EEditFlag.Modified, MapsEnum.EEditFlag.Deleted
                     ' Example: Count 6, start 2, slots 2 to 5 flagged Update, None, NotUse, None
                     ' give targets {3, 4, 5}. Two Add sources land in slots 3 and 4, and 2 is
                     ' returned.
+                    If intCnt >= intTargetsCnt Then Exit For
                     ConvertItem(oSource, .Item(intTargets(intCnt)), oAppOption)
                     intCnt += 1
               End Select
