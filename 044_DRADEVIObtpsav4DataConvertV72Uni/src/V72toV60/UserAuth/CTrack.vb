@@ -38,10 +38,10 @@ Namespace V72toV60.UserAuth
 
             With destList
 
-                ' Only slots after intStartIndex are scanned, and the test is strictly less than
-                ' Count - 1. A start index on or past the last item therefore converts nothing and
+                ' Only slots from intStartIndex on are scanned, and the test is strictly less than
+                ' Count. A start index past the last item therefore converts nothing and
                 ' returns 0.
-                If (intStartIndex < .Count - 1) Then
+                If (intStartIndex < .Count) Then
                     For intLoop = intStartIndex To .Count - 1
                         Select Case .Item(intLoop).EditFlag
                             Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
@@ -61,6 +61,7 @@ Namespace V72toV60.UserAuth
                                     ' The n-th source item flagged Add, All or Update is written
                                     ' into the n-th destination slot flagged Add or All. Both
                                     ' lists must hold these items in the same order.
+                                    If countUserID >= countTrackID Then Exit For
                                     ConvertItem(itemX, .Item(destIndexArray(countUserID)), oAppOption, IsMonochrome)
                                     countUserID += 1
                             End Select
