@@ -46,9 +46,9 @@ Namespace V72toV60.UserAuth
 
             '変更のインデックス配列を作成
             dest = destList
-            ' Nothing is converted and 0 is returned unless intStartIndex is below dest.Count - 1.
-            ' For example, with 5 dest entries a start index of 4 converts nothing.
-            If intStartIndex < dest.Count - 1 Then
+            ' Nothing is converted and 0 is returned unless intStartIndex is below dest.Count.
+            ' For example, with 5 dest entries a start index of 5 converts nothing.
+            If intStartIndex <= dest.Count - 1 Then
                 ' Collects, in ascending order, the positions from intStartIndex onward whose
                 ' entries are flagged Add or Modify. These are the only slots that get
                 ' overwritten.
@@ -63,8 +63,8 @@ Namespace V72toV60.UserAuth
                 'データ追加
                 If intChangeIndexCnt > 0 Then
                     ' The n-th source flagged Add, Modify or NoChange is written into the n-th
-                    ' collected slot. There must be at least as many collected slots as such
-                    ' sources. Sources with any other flag take no slot.
+                    ' collected slot, and the loop stops once every slot is written. Sources with
+                    ' any other flag take no slot.
                     For Each source In sourceList
                         Select Case source.EditFlag
                             Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -72,6 +72,7 @@ Namespace V72toV60.UserAuth
                                  DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Converts into the existing dest entry, so that entry's object is
                                 ' kept and filled in place.
+                                If intAddDataCnt >= intChangeIndexCnt Then Exit For
                                 CUser.ConvertItem(source, dest(aryChangeIndexList(intAddDataCnt)), oAppOption)
                                 intAddDataCnt += 1
                         End Select
