@@ -34,9 +34,9 @@ Public Class CTrack
 
         With destList
 
-            ' Strict test: at least two destination items must lie at or after intStartIndex.
+            ' At least one destination item must lie at or after intStartIndex.
             ' Otherwise nothing is written and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -56,8 +56,9 @@ Public Class CTrack
                                  DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The n-th qualifying source item always lands in the n-th
-                                ' collected slot. If there are more qualifying source items than
-                                ' slots, this lookup throws.
+                                ' collected slot. Qualifying source items past the last slot are
+                                ' left out.
+                                If intCount >= intIndex Then Exit For
                                 ConvertItem(item, .Item(aryIndex(intCount)), oAppOption, IsMonochrome)
                                 intCount += 1
                         End Select
