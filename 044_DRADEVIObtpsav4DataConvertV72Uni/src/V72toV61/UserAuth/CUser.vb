@@ -49,7 +49,7 @@ Namespace V72toV61.UserAuth
             Dim j As Integer = 0
             Dim i As Integer
             '
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     ' Only dest entries flagged Chg or TempTargeted_Chg from intStartIndex onward
                     ' can receive converted data. Other entries are never written.
@@ -72,6 +72,9 @@ Namespace V72toV61.UserAuth
                                         DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                         DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
                                 '
+                                If j >= num Then
+                                    Exit For
+                                End If
                                 CUser.ConvertItem(tempV72, destList.Item(UpdateList(j)), oAppOption)
                                 j += 1
                             Case Else
