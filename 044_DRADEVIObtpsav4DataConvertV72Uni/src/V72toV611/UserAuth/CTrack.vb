@@ -85,13 +85,13 @@ Namespace V72toV611.UserAuth
             Dim nPos As Integer   ' Count
             Dim nMax As Integer   ' End point
 
-            ' When intStartIndex is at or past the last index of destList, nothing is scanned and
+            ' When intStartIndex is past the last index of destList, nothing is scanned and
             ' 0 is returned.
             With destList
                 '-----------------------------------------------
                 ' Check whether there is a blank and add
                 '-----------------------------------------------
-                If (intStartIndex < (.Count - 1)) Then
+                If (intStartIndex <= (.Count - 1)) Then
                     ' Entries flagged eNew or eDNewU count as free slots. Their indexes are
                     ' collected in ascending order, so source items fill the lowest free slot
                     ' first.
@@ -127,6 +127,9 @@ Namespace V72toV611.UserAuth
                                     ' existing slot object is passed as dest and is filled in
                                     ' place, so destList already holds the result.
                                     intTargetCount += 1
+                                    If (intTargetCount >= intEmptyCount) Then
+                                        Exit For
+                                    End If
                                 Case Else
                                     ' There is no process
                             End Select
