@@ -75,6 +75,7 @@ Public Class CUser
                                 ' For example, if slots 3 and 5 were collected and two source
                                 ' items qualify, the first overwrites slot 3 and the second slot
                                 ' 5. Items with other flags are skipped and use no slot.
+                                If intIndex2 >= intIndex1 Then Exit For
                                 ConvertItem(sourceItem, .Item(destIndex(intIndex2)), oAppOption)
                                 intIndex2 += 1
                         End Select
