@@ -58,9 +58,9 @@ Namespace V72toV612.UserAuth
             Dim cnt As Integer
 
             With destList
-                ' Collection runs only when intStartIndex is below Count - 1. With fewer than two
+                ' Collection runs only when intStartIndex is below Count. With no
                 ' entries from the start position, nothing is written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For cnt = intStartIndex To .Count - 1
                         ' Only destination entries flagged Add or Modified are used as targets,
                         ' and their indexes are kept in list order.
@@ -79,6 +79,7 @@ Namespace V72toV612.UserAuth
                         ' slot, and so on. Source entries with any other flag are skipped and use
                         ' no slot.
                         For Each item In sourceList
+                            If idx >= i Then Exit For
 
                             Select Case item.EditFlag
                                 Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
