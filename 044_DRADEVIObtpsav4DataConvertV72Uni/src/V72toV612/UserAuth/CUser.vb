@@ -32,9 +32,8 @@ Namespace V72toV612.UserAuth
             Dim intConutCounter As Integer = 0
             Dim intPos As Integer
             With destList
-                ' The comparison is strict, so a start index of Count - 1 or more scans nothing
-                ' and returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' A start index of Count or more scans nothing and returns 0.
+                If intStartIndex <= .Count - 1 Then
                     For intPos = intStartIndex To .Count - 1
                         Select Case .Item(intPos).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -49,9 +48,9 @@ Namespace V72toV612.UserAuth
 
                     If intIndexCounter > 0 Then
                         ' Matching source users are paired with the recorded positions in order.
-                        ' Their number must not exceed intIndexCounter, or the intIndex lookup
-                        ' throws.
+                        ' The loop stops once every recorded position has been written.
                         For Each oUser In sourceList
+                            If intConutCounter >= intIndexCounter Then Exit For
                             Select Case oUser.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
