@@ -64,9 +64,9 @@ Public Class CTrack
         Dim EditIndex() As Integer = Nothing
         Dim EditIndexCount As Integer = 0
         Dim SourceIndex As Integer = 0
-        ' Nothing is merged, and 0 is returned, unless intStartIndex is below the last index of
-        ' destList.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is merged, and 0 is returned, unless intStartIndex is at or below the last index
+        ' of destList.
+        If intStartIndex < destList.Count Then
             ' Collects, in order, the destList positions from intStartIndex onward whose entries
             ' are flagged Modify or Delete. Example: destList has 5 entries, intStartIndex is 1,
             ' and entries 2 and 4 carry those flags, so EditIndex becomes {2, 4}.
@@ -89,10 +89,10 @@ Public Class CTrack
                         ' position. In the example, the first two such entries overwrite
                         ' destList(2) and destList(4), and the method returns 2.
                         Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, CType(3, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag), DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
-                            ' There must be no more qualifying source entries than collected
-                            ' positions, or EditIndex(SourceIndex) is out of range and throws. The
-                            ' return value is discarded, and the merge relies on ConvertItem
-                            ' filling the passed destination.
+                            ' Qualifying source entries past the last collected position are
+                            ' left out. The return value is discarded, and the merge relies on
+                            ' ConvertItem filling the passed destination.
+                            If SourceIndex >= EditIndexCount Then Exit For
                             ConvertItem(source, destList(EditIndex(SourceIndex)), oAppOption, IsMonochrome)
                             SourceIndex += 1
                         Case Else
