@@ -54,9 +54,9 @@ Namespace V72toV62.UserAuth
 
 
             With destList
-                ' Nothing is updated and 0 is returned unless intStartIndex is less than Count -
-                ' 1, so a start index at the last entry or beyond leaves destList untouched.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is updated and 0 is returned unless intStartIndex is less than Count,
+                ' so a start index beyond the last entry leaves destList untouched.
+                If intStartIndex < .Count Then
                     ' 更新対象インデックスを生成する
                     For i = intStartIndex To .Count - 1
                         Dim enumEditFLagBuff As V62.Device.Common.CEnumDefine.EEditFlag
@@ -83,9 +83,9 @@ Namespace V72toV62.UserAuth
                                      V72.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Pairing is by position only: the nth source entry flagged
                                     ' Create, UnChange or Modify overwrites the nth destination
-                                    ' entry flagged Modify or Delete. If there are more such
-                                    ' source entries than flagged destination entries, the index
-                                    ' runs past the end of the array and throws.
+                                    ' entry flagged Modify or Delete. Such source entries past the
+                                    ' last flagged destination entry are left out.
+                                    If intCnt >= intArrayIndexForUpdate Then Exit For
                                     ConvertItem(objSourceObj, .Item(aryUpdateIndex(intCnt)), oAppOption)
                                     intCnt += 1
                             End Select
