@@ -61,9 +61,9 @@ Namespace V72toV63.UserAuth
 
             With destList
 
-                ' Returns 0 unless at least two destination items lie at or after intStartIndex.
-                ' For example, Count 5 with intStartIndex 4 returns 0 without scanning.
-                If intStartIndex >= .Count - 1 Then
+                ' Returns 0 unless at least one destination item lies at or after intStartIndex.
+                ' For example, Count 5 with intStartIndex 5 returns 0 without scanning.
+                If intStartIndex >= .Count Then
                     Return 0
                 End If
 
@@ -85,12 +85,12 @@ Namespace V72toV63.UserAuth
 
                 ' Pairing is by position: the n-th source item flagged None, Update or Add
                 ' overwrites the destination item at intArray(n). Source items with other flags
-                ' use no slot. If more source items qualify than slots were collected,
-                ' intArray(intIndex) throws an index-out-of-range exception after the earlier
-                ' slots have already been overwritten.
+                ' use no slot. Source items that qualify past the last collected slot are left
+                ' out.
                 For Each element In sourceList
                     Select Case element.EditFlag
                         Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Appended
+                            If intIndex >= intPutCount Then Exit For
                             ConvertItem(element, .Item(intArray(intIndex)), oAppOption, IsMonochrome)
                             intIndex = intIndex + 1
                     End Select
