@@ -39,9 +39,9 @@ Public Class CUser
         Dim intCount As Integer = 0
 
         With destList
-            ' The scan runs only when intStartIndex is below Count - 1, so at least two entries
+            ' The scan runs only when intStartIndex is at most Count - 1, so at least one entry
             ' must lie at or after it; otherwise 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For idx As Integer = intStartIndex To .Count - 1
                     Select Case .Item(idx).EditFlag
                         Case EEditFlag.Modified, EEditFlag.Deleted
@@ -55,13 +55,13 @@ Public Class CUser
                 Next
 
                 If intCCount > 0 Then
-                    ' Matching source entries fill the collected slots one by one. The source must
-                    ' not hold more None, Add or Delete entries than slots were collected, or
-                    ' intCopyIndex(intCount) indexes past the array and throws.
+                    ' Matching source entries fill the collected slots one by one. None, Add or
+                    ' Delete entries past the last collected slot are left out.
                     For Each itm As DataObjectV72.Device.UserAuth.CUserInfo In sourceList
                         Select Case itm.EditFlag
                             Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                If intCount >= intCCount Then Exit For
                                 ConvertItem(itm, destList(intCopyIndex(intCount)), oAppOption)
                                 intCount += 1
                             Case Else
