@@ -59,6 +59,7 @@ Public Class CTrack
                                 ' Passing the existing entry makes ConvertItem write into it
                                 ' instead of creating a new one, so the destination list keeps its
                                 ' length and order.
+                                If intEditPointProgress >= intEditPointCount Then Exit For
                                 ConvertItem(itemSource, .Item(intEditPoint(intEditPointProgress)), oAppOption, IsMonochrome)
                                 intEditPointProgress += 1
                         End Select
