@@ -33,9 +33,9 @@ Public Class CUser
         Dim aryModifiedIndex() As Integer = Nothing
         Dim intModifiedCount As Integer = 0
         Dim index As Integer = 0
-        ' Runs only when at least two entries lie from intStartIndex to the end. For example, with
-        ' Count 5 and intStartIndex 4 nothing is written and 0 is returned.
-        If intStartIndex < (destList.Count - 1) Then
+        ' Runs only when at least one entry lies from intStartIndex to the end. For example, with
+        ' Count 5 and intStartIndex 5 nothing is written and 0 is returned.
+        If intStartIndex < destList.Count Then
             For i As Integer = intStartIndex To destList.Count - 1
                 Select Case destList.Item(i).EditFlag
                     Case EEditFlag.Appended, EEditFlag.Modified
@@ -46,14 +46,15 @@ Public Class CUser
             Next
             If intModifiedCount > 0 Then
                 ' The nth source flagged New, Modified or Unchanged fills the nth collected slot.
-                ' Other sources are skipped and take no slot. There must not be more such sources
-                ' than slots, or aryModifiedIndex(index) goes past the array.
+                ' Other sources are skipped and take no slot. Such sources past the last slot are
+                ' left out.
                 For Each source As SrcUserAuth.CUserInfo In sourceList
                     Select Case source.EditFlag
                         Case SrcEnumDefine.EEditFlag.Appended, SrcEnumDefine.EEditFlag.Modified,
                         SrcEnumDefine.EEditFlag.Unchanged
                             ' The result is not needed because the existing dest entry is changed
                             ' in place.
+                            If index >= intModifiedCount Then Exit For
                             ConvertItem(source, destList.Item(aryModifiedIndex(index)), oAppOption)
                             index += 1
                     End Select
