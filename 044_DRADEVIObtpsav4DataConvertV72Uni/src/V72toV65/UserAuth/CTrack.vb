@@ -26,7 +26,7 @@ Public Class CTrack
 		' Collects, in ascending order, the destination positions from intStartIndex onward whose
 		' flag is Modified or DeletedAfterModified. These positions are the slots that get
 		' overwritten.
-		If intStartIndex < destList.Count - 1 Then
+		If intStartIndex <= destList.Count - 1 Then
 			For i As Integer = intStartIndex To destList.Count - 1
 				Select Case destList(i).EditFlag
 					Case CType(DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag), _
@@ -46,6 +46,7 @@ Public Class CTrack
 						Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, _
 							DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted, _
 							DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Added
+							If iNowCount >= intCount Then Exit For
 							ConvertItem(sourceObject, destList(arrIndex(iNowCount)), oAppOption, IsMonochrome)
 							iNowCount += 1
 					End Select
