@@ -31,9 +31,9 @@ Namespace V72toV66.UserAuth
 			Dim intAddObjCount As Integer = 0
 			Dim intCount As Integer = 0
 			With destList
-				' Nothing is filled and 0 is returned when intStartIndex is the last slot or
-				' beyond, because the test is against Count - 1 rather than Count.
-				If intStartIndex < (.Count - 1) Then
+				' Nothing is filled and 0 is returned when intStartIndex is beyond the last
+				' slot.
+				If intStartIndex < .Count Then
 					For i = intStartIndex To .Count - 1
 						' Only destination slots flagged insert or update receive data. Their
 						' indexes are collected in ascending order, so sources fill them front to
@@ -56,9 +56,9 @@ Namespace V72toV66.UserAuth
 							If TrackInfo.EditFlag = KoFileTool.Device.Common.CEnumDefine.EEditFlag.Registered Or _
 								 TrackInfo.EditFlag = KoFileTool.Device.Common.CEnumDefine.EEditFlag.Appended Or _
 								 TrackInfo.EditFlag = KoFileTool.Device.Common.CEnumDefine.EEditFlag.Modified Then
-								' intCount also indexes intAddObj, so the number of qualifying
-								' sources must not exceed the collected slots, or this index goes
-								' past the array.
+								' intCount also indexes intAddObj, so qualifying sources past the
+								' last collected slot are left out.
+								If intCount >= intAddObjCount Then Exit For
 								ConvertItem(TrackInfo, .Item(intAddObj(intCount)), oAppOption, IsMonochrome)
 								intCount += 1
 							End If
