@@ -53,6 +53,7 @@ Public Class CUser
                     Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
                         ' Each source user flagged Normal, Modify or New fills the next collected
                         ' slot in place. Users with other flags are skipped and take no slot.
+                        If intCount2 >= intCount Then Exit For
                         Call ConvertItem(oItem, objDst.Item(aryIndex(intCount2)), oAppOption)
                         intCount2 += 1
                 End Select
