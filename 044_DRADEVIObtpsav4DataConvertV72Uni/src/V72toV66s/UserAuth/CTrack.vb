@@ -54,7 +54,7 @@ Namespace V72toV66s.UserAuth
             Dim intRet As Integer = 0
 
             With destList
-                If intStartIndex >= (.Count - 1) Then GoTo EndProc
+                If intStartIndex > (.Count - 1) Then GoTo EndProc
 
                 '更新するIndexをセットする
                 For intLoop = intStartIndex To (.Count - 1)
@@ -87,6 +87,7 @@ Namespace V72toV66s.UserAuth
                              DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' ConvertItem fills the existing dest object in place, so the matching
                             ' entry in destList is updated without being replaced.
+                            If intRet >= intIndex Then Exit For
                             ConvertItem(item, _
                                         .Item(intAryIndex(intRet)), _
                                         oAppOption, _
