@@ -49,9 +49,9 @@ Namespace V72toV66s.UserAuth
             Dim j As Integer = 0
             Dim intIndex As Integer
             With destList
-                ' Copying happens only when intStartIndex is below the last index of destList.
+                ' Copying happens only when intStartIndex is not beyond the last index of destList.
                 ' Otherwise nothing changes and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Collects, in order, the dest indexes flagged AddData or Update. These are
                     ' the entries that receive converted data in place.
                     For intIndex = intStartIndex To .Count - 1
@@ -70,8 +70,8 @@ Namespace V72toV66s.UserAuth
                         '-- 指定されたソースの件数分ループ
                         For Each item As DRADEVIO.bt.psa.v4.DataObjectV72.Device.UserAuth.CUserInfo In sourceList
                             ' Only source items flagged None, AddData or Update are copied. Each
-                            ' one takes the next collected index in turn, so there must be no more
-                            ' of them than collected indexes. Example: with intStartIndex 2 and
+                            ' one takes the next collected index in turn; those past the last
+                            ' collected index are left out. Example: with intStartIndex 2 and
                             ' flags Update, None, AddData at indexes 2 to 4, arrList is {2, 4};
                             ' the first qualifying source item goes to index 2 and the second to
                             ' index 4.
@@ -80,6 +80,7 @@ Namespace V72toV66s.UserAuth
                                      DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '-- データコピー
+                                    If j >= i Then Exit For
                                     ConvertItem(item, .Item(arrList(j)), oAppOption)
                                     ' j counts the copied items and is the return value.
                                     j = j + 1
