@@ -32,9 +32,9 @@ Namespace V72toV67.UserAuth
 
             ' 変更対象のListのIndexを退避
             With destList
-                ' Nothing is collected unless intStartIndex is below the last index, so a start on
-                ' the last record or beyond leaves destList as it is and returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is collected unless intStartIndex is within the list, so a start beyond
+                ' the last record leaves destList as it is and returns 0.
+                If intStartIndex < .Count Then
                     ' Records flagged Add or Replace from intStartIndex on become the slots to
                     ' overwrite, kept in list order.
                     For intIndex = intStartIndex To .Count - 1
@@ -59,6 +59,7 @@ Namespace V72toV67.UserAuth
                                 Case EEditFlag.Registered, EEditFlag.Modified, EEditFlag.Deleted
                                     ' The record at the slot is updated in place. The return value
                                     ' is not needed because the same object is changed.
+                                    If intListIndex >= intListCount Then Exit For
                                     ConvertItem(sourceItem, destList.Item(aryTargetIndex(intListIndex)), oAppOption, IsMonochrome)
                                     intListIndex = intListIndex + 1
                             End Select
