@@ -66,6 +66,7 @@ Namespace V72toV67.UserAuth
                             Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.NotRegistered
                                 ' Converts into the existing dest object, so the return value is
                                 ' not needed here.
+                                If intCount >= intArgCount Then Exit For
                                 ConvertItem(oSource, destList(aryArgs(intCount)), oAppOption)
                                 intCount += 1
                         End Select
