@@ -44,9 +44,9 @@ Namespace V72toV71.UserAuth
             Dim intCount As Integer = 0
             Dim i As Integer = 0
             With destList
-                ' Only runs when the start index is below the last index. With Count 5 and
-                ' intStartIndex 4, nothing is moved and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Only runs when the start index is at or below the last index. With Count 5 and
+                ' intStartIndex 5, nothing is moved and 0 is returned.
+                If intStartIndex <= .Count - 1 Then
                     ' Collects the positions of destination items flagged Changed or Deleted.
                     ' These are the only slots that source items are written into.
                     For index As Integer = intStartIndex To .Count - 1
@@ -64,6 +64,7 @@ Namespace V72toV71.UserAuth
                                 Case EEditFlag.Registered,
                                      EEditFlag.Appended,
                                      EEditFlag.Changed
+                                    If i >= intCount Then Exit For
                                     ConvertItem(itemSource, .Item(arrIndex(i)), oAppOption, IsMonochrome)
                                     i += 1
                             End Select
