@@ -109,6 +109,7 @@ Public Class CDeviceDetailInfo
             .LoadingOption = Me.LoadingOption.Copy()
             .ControllerInfList = Me.ControllerInfList.Copy()
             .SupportFunction = Me.SupportFunction.Copy()
+            If Me.Sensor IsNot Nothing Then .Sensor = Me.Sensor.Copy()
             .ExtensionFunction = Me.ExtensionFunction.Copy()
             .SystemConnection = Me.SystemConnection.Copy()
         End With
@@ -132,12 +133,18 @@ Public Class CDeviceDetailInfo
             If Me.ControllerInfList.Equals(.ControllerInfList) = False Then Return False
             '対応機能情報
             If Me.SupportFunction.Equals(.SupportFunction) = False Then Return False
+            'センサー情報
+            If Me.Sensor Is Nothing OrElse .Sensor Is Nothing Then
+                If Me.Sensor IsNot .Sensor Then Return False
+            ElseIf Me.Sensor.Equals(.Sensor) = False Then
+                Return False
+            End If
             '拡張機能情報
             If Me.ExtensionFunction.Equals(.ExtensionFunction) = False Then Return False
             'システム接続
             If Me.SystemConnection.Equals(.SystemConnection) = False Then Return False
         End With
-        ' Reached only when all six compared members report a match.
+        ' Reached only when all seven compared members report a match.
         Return True
     End Function
 
