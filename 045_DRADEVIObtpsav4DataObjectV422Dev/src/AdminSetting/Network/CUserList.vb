@@ -134,7 +134,7 @@ Namespace AdminSetting.Network
                     Return lsi
                 End If
             Next
-            Return Nothing
+            Return -1
         End Function
 
         ''' <summary>全ユーザーのパスワード設定可否</summary>
