@@ -607,7 +607,7 @@ Namespace AdminSetting.Network
         <XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                If myEnable = SslType_Off Then Return False
+                If myEnable = SslType_Off OrElse myEnable = "False" Then Return False
                 Return True
             End Get
             Set(ByVal value As Boolean)
