@@ -322,6 +322,7 @@ Namespace AdminSetting.Permanent
                 .PCFaxSetting = Me.PCFaxSetting.Copy()
                 ' Assigned rather than copied, since String is immutable.
                 .ReceiveInfoApportion = Me.ReceiveInfoApportion
+                .SenderInfoApportion = Me.SenderInfoApportion
                 .Forwarding2 = Me.Forwarding2.Copy()
                 .PCFaxSetting2 = Me.PCFaxSetting2.Copy()
                 .FaxImageQualitySetting = Me.FaxImageQualitySetting.Copy()
@@ -412,6 +413,10 @@ Namespace AdminSetting.Permanent
                 'LT2009-013 basic[34] non check support for [Copy Forward] -- End
 
                 If Not Me.ReceiveInfoApportion.Equals(.ReceiveInfoApportion) Then
+                    Return False
+                End If
+
+                If Not String.Equals(Me.SenderInfoApportion, .SenderInfoApportion) Then
                     Return False
                 End If
 
