@@ -37,9 +37,9 @@ Public Class CDataUtility
                 Return ""
             End If
 
-            ' Only String properties yield text. A path that reaches one returns it even if
-            ' segments remain.
-            If (prop.PropertyType.Name.Equals("String")) Then
+            ' The last segment yields text whatever its type. A String property returns its text
+            ' even if segments remain.
+            If (index = -1 OrElse prop.PropertyType.Name.Equals("String")) Then
                 Return Convert.ToString(nextObj)
             End If
 
