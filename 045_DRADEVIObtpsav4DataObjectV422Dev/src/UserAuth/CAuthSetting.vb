@@ -213,9 +213,10 @@ Public Class CAuthSetting
 
         Set(ByVal value As String)
             ' 変更できるのはModeがDevice or Serverのときのみ
-            If AuthMode.AuthType.Equals("None") Then
-                ' A change is made only when AuthType is not "None" and TrackType is neither
-                ' "None" nor "Password". Otherwise the value is dropped without error.
+            If AuthMode.AuthType.Equals("None") OrElse AuthMode.AuthType.Equals("MiddleServer") Then
+                ' A change is made only when AuthType is neither "None" nor "MiddleServer" and
+                ' TrackType is neither "None" nor "Password". Otherwise the value is dropped
+                ' without error.
                 Return
             End If
             If TrackMode.TrackType.Equals("None") Then
