@@ -66,7 +66,8 @@ Namespace SdkLibV69.ComSequence
 
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
-
+                RaiseEvent TakEnd()
+                Return
             End If
             m_ResultDevice = m_targetDevice.Copy
             m_LastError = ESDKLIBERROR.NO_ERROR
@@ -180,7 +181,7 @@ Namespace SdkLibV69.ComSequence
             If m_CanRestoreAuthCounter = False Then
                 ' Each entry is flagged for a counter clear, so it is not restored still in its
                 ' input-error state.
-                With m_targetDevice.DeviceData.Authentication
+                With m_targetDevice.DeviceDataB02.Authentication
 
                     '認証ユーザー入力error項目対応処理 UserCollection
                     Dim buf_UserColliection As SDK.UserAuth.CUserInfoCollection
