@@ -324,6 +324,7 @@ Namespace SdkLibV69.ComSequence
             ' 機器に接続
             If Not Connect(m_DeviceManagementInfo) Then
                 LastError = ESDKLIBERROR.CONNECT
+                myLogger.Close()
                 Return False
             End If
 
@@ -332,6 +333,7 @@ Namespace SdkLibV69.ComSequence
             ' ログインしてSessionKeyとLockKeyを取得する
             If Not Login() Then
                 LastError = ESDKLIBERROR.LOGIN
+                myLogger.Close()
                 Return False
             End If
 
@@ -343,6 +345,8 @@ Namespace SdkLibV69.ComSequence
             ' 機器情報を取得
             If Not GetDeviceInfo_SupportFunction() Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()
+                myLogger.Close()
                 Return False
             End If
 
@@ -448,8 +452,8 @@ Namespace SdkLibV69.ComSequence
 
                 ' The host address has its colons replaced by underscores before it becomes part
                 ' of the file name, so an IPv6 host such as "fe80::1" contributes "fe80__1". The
-                ' path is set here, before the save, so from this point the cleanup treats the
-                ' backup as existing.
+                ' path is set here, before the save; the cleanup treats the backup as existing
+                ' only once the save has succeeded.
                 backuppath = m_DataFolder & System.IO.Path.DirectorySeparatorChar & CBackupConst.GetBackupFileName(m_DeviceManagementInfo.HostAddress.Replace(":", "_"), CBackupConst.EFunctionType.AuthDevice)
                 Dim backupContainer As CCommonBackupContainer = CBackupDataFactory.CreateSystemBackupContainer(CConvertUtil.ConvertDeviceManagementInfo(m_DeviceManagementInfo), m_targetDevice, CBackupConst.EFunctionType.AuthDevice)
                 ' The recovery backup is written before anything on the device is changed. If it
@@ -705,7 +709,7 @@ Namespace SdkLibV69.ComSequence
                     If LastError <> ESDKLIBERROR.NO_ERROR Then
 
                         'BackupDone情報がバックアップファイル書き込みがある場合
-                        If Not backuppath.Equals("") Then
+                        If Not backuppath.Equals("") AndAlso isSaveBackup Then
                             'SuperRestore実施可能通知
                             m_DeviceManagementInfo.SuperRestoreInfo.Enable = True
                             'BackupFile情報を設定
