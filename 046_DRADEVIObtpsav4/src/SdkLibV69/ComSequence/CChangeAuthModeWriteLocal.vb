@@ -98,6 +98,8 @@ Namespace SdkLibV69.ComSequence
             If m_targetDevice Is Nothing Then
                 'modified by 中国 C# SRC MFPInitialSettings #976 on 20141222 End
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Exit Sub
             End If
 
             ' The result starts as a copy taken before WriteDeviceInfo changes m_targetDevice.
