@@ -60,6 +60,8 @@ Namespace SdkLibV69.ComSequence
 
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Return
             End If
 
             ' These snapshots are taken before WriteDeviceInfo because that method overwrites
@@ -126,6 +128,9 @@ Namespace SdkLibV69.ComSequence
 
             If Not GetDeviceInfo_SupportFunction() Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
 
@@ -145,8 +150,10 @@ Namespace SdkLibV69.ComSequence
 
                 If auditLogStatus = EAuditLogStatus.Full Then
                     Dim msgbox As New CMessageBox
-                    progressResume()
+                    progressSuspend()
                     Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    progressResume()
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 End If
 
@@ -202,8 +209,8 @@ Namespace SdkLibV69.ComSequence
                 Dim oContainer As CCommonBackupContainer
                 oContainer = CBackupDataFactory.CreateSystemBackupContainer(CConvertUtil.ConvertDeviceManagementInfo(Me.m_DeviceManagementInfo), Me.m_targetDevice, CBackupConst.EFunctionType.SYSTEM)
                 ' The backup is encrypted with m_CryptoKey. If saving fails, the sequence returns
-                ' before any clear or write reaches the device. From here on PATH is non-empty, so
-                ' a later failure records this file in SuperRestoreInfo.
+                ' before any clear or write reaches the device. From here until the backup is deleted
+                ' PATH is non-empty, so a failure in that span records this file in SuperRestoreInfo.
                 Dim bolRet As Boolean = CBackupDataFactory.SaveWithCryptoTo(oContainer, PATH, Me.m_CryptoKey)
 
                 If Not bolRet Then
@@ -441,6 +448,7 @@ Namespace SdkLibV69.ComSequence
 
                 ' ユーザ情報の再取得
                 System.IO.File.Delete(PATH)
+                PATH = ""
                 ' By this point the backup file has been deleted, so the re-reads below run with
                 ' no backup left on disk.
                 bolRet = GetAuthData()
@@ -906,7 +914,12 @@ Namespace SdkLibV69.ComSequence
         Public Shadows Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 ' The fault code string is converted to an integer.
-                Return CInt(m_Fault.faultcode)
+                If m_Fault Is Nothing Then
+                    Return -1
+                End If
+                Dim code As Integer
+                Integer.TryParse(m_Fault.faultcode, code)
+                Return code
             End Get
             Set(ByVal value As Integer)
                 m_Fault.faultcode = CStr(value)
