@@ -125,6 +125,9 @@ Public Class CChangeCounterWriteSequence
         ''本体ID情報を取得します
         If Not getDeviceInfo_SupportFunction() Then
             LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+            logout()
+            myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+            myLogger.Close()
             Return False
         End If
 
@@ -423,8 +426,8 @@ Public Class CChangeCounterWriteSequence
         Catch ex As Exception
         Finally
             ' This block runs on every Return inside the Try, including the early ones. The
-            ' returns after connect, login and getDeviceInfo_SupportFunction come before the Try,
-            ' so there is no unlock, logout or logger close on those paths.
+            ' returns after connect and login come before the Try, so there is no unlock, logout
+            ' or logger close on those paths.
             Try
 
                 ' All conflict errors write the same "ConflictData" log entry. Other errors are
