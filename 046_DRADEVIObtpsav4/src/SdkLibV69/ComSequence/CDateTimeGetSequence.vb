@@ -21,10 +21,12 @@ Public Class CDateTimeGetSequence
         ' busy.
         Application.DoEvents()
         RaiseEvent NextProgress(100)
-        ' Replaces m_targetDevice, so a Device assigned before Execute is not the one Device
-        ' returns after TakEnd.
-        m_targetDevice = New CDevice
-        ' Raised last, so end handlers see the full progress value and the new device.
+        ' Creates m_targetDevice only when none was assigned, so a Device assigned before Execute
+        ' is the one Device returns after TakEnd.
+        If m_targetDevice Is Nothing Then
+            m_targetDevice = New CDevice
+        End If
+        ' Raised last, so end handlers see the full progress value and the device.
         RaiseEvent TakEnd()
     End Sub
     Public Function GetDeviceDateTimeInfo(ByVal _Device As DRADEVIO.bt.psa.v4.DataObjectV69.CDevice, ByVal _DeviceManagementInfo As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo) As Boolean
