@@ -64,6 +64,7 @@ Namespace SdkLibV69.ComSequence
                             Exit Try
                         Else
                             m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
+                            DisposeDialogs()
                         End If
                         progressResume()
                     End If
@@ -156,7 +157,12 @@ Namespace SdkLibV69.ComSequence
                 m_LastError = ESDKLIBERROR.USER_CANCEL
 
             Catch ex As Exception
+                ' A failure to save the cache after a good load leaves the load's result.
+                If Not m_ExecuteResult AndAlso m_LastError = ESDKLIBERROR.NO_ERROR Then
+                    m_LastError = ESDKLIBERROR.UNKNOWN
+                End If
             Finally
+                DisposeDialogs()
                 RaiseEvent TakEnd()
                 RaiseEvent NextProgress(100)
             End Try
@@ -503,6 +509,7 @@ Namespace SdkLibV69.ComSequence
                 ' swallowed, so the value being returned is never replaced. The logger is closed
                 ' here, so it is not written to after this point.
                 Try
+                    DisposeDialogs()
                     RaiseEvent NextProgress(100)
                     If LastError <> ESDKLIBERROR.NO_ERROR Then
                         GetLastOpenApiError()
@@ -572,7 +579,7 @@ Namespace SdkLibV69.ComSequence
 
         Public Property Parent() As System.Windows.Forms.Form Implements IComExecutable.Parent
             Get
-                Return Form.ActiveForm
+                Return m_ParentForm
             End Get
             Set(ByVal Value As System.Windows.Forms.Form)
                 m_ParentForm = Value
@@ -721,6 +728,7 @@ Namespace SdkLibV69.ComSequence
             Catch ex As Exception
             Finally
                 Try
+                    DisposeDialogs()
                     Logout()
                     If AFTER_LOGIN_WAIT Then System.Threading.Thread.Sleep(AFTER_LOGIN_WAIT)
                     Try
@@ -756,6 +764,17 @@ Namespace SdkLibV69.ComSequence
         End Sub
         Private Sub ShowSSLNone_WarningMessage()
             myDialogResult = frmSSLNone_Warning.ShowDialog(m_ParentForm)
+        End Sub
+
+        Private Sub DisposeDialogs()
+            If frmSSLWarning IsNot Nothing Then frmSSLWarning.Dispose()
+            If frmAdminPasswordInputView IsNot Nothing Then frmAdminPasswordInputView.Dispose()
+            If frmCommunicationSetting IsNot Nothing Then frmCommunicationSetting.Dispose()
+            If frmSSLNone_Warning IsNot Nothing Then frmSSLNone_Warning.Dispose()
+            frmSSLWarning = Nothing
+            frmAdminPasswordInputView = Nothing
+            frmCommunicationSetting = Nothing
+            frmSSLNone_Warning = Nothing
         End Sub
 
         Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
