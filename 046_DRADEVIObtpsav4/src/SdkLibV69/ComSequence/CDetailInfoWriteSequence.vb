@@ -418,10 +418,10 @@ Public Class CDetailInfoWriteSequence
     End Function
 
     ''' <summary>
-    ''' Decides whether the write runs under a device lock. The branches are exclusive, in this
-    ''' priority order. PRODUCT always locks. Otherwise USER_AUTH locks when auth data, operation
-    ''' level, TSI or fax settings changed, and address and scan changes are not looked at then.
-    ''' Otherwise ADDRESS locks when the public box check hits for addresses or program keys to
+    ''' Decides whether the write runs under a device lock, checked in this priority order.
+    ''' PRODUCT always locks. Otherwise USER_AUTH locks when auth data, operation level, TSI or fax
+    ''' settings changed. If no lock is required yet, ADDRESS locks when the public box check hits
+    ''' for addresses or program keys to
     ''' register, or when scan settings changed. With none of these selected, no lock is taken.
     ''' </summary>
     Private Sub checkDeviceLockRequire()
@@ -445,7 +445,8 @@ Public Class CDetailInfoWriteSequence
             If bHit Then
                 m_DeviceLockRequire = True
             End If
-        ElseIf m_DeviceManagementInfo.IsLoadFunction(InterfaceDefine.CEnumDefine.EFunction.ADDRESS) Then
+        End If
+        If Not m_DeviceLockRequire AndAlso m_DeviceManagementInfo.IsLoadFunction(InterfaceDefine.CEnumDefine.EFunction.ADDRESS) Then
             Dim myList As CAbbrCollection = CAddressDataUtility.CreateRegistAbbrList(m_targetDevice)
             Dim bHit As Boolean
             bHit = CAddressDataUtility.CheckPublicBoxListForDeviceLock(myList)
@@ -924,6 +925,7 @@ Public Class CDetailInfoWriteSequence
             trackInfo = Nothing
             For nIdx As Integer = 0 To userList.Count - 1
                 userInfo = userList.Item(nIdx)
+                trackInfo = Nothing
                 If isGoodKey(userInfo.AuthUserSetting.TrackName) Then
                     trackInfo = trackList.ItemByTrackName(userInfo.AuthUserSetting.TrackName)
                 ElseIf isGoodKey(userInfo.AuthUserSetting.TrackID) AndAlso isGoodId(userInfo.AuthUserSetting.TrackID) Then
@@ -2158,6 +2160,7 @@ Public Class CDetailInfoWriteSequence
                 'DevRptSetPackageDataStatus受信なしカウントダウン処理
                 m_CountDownValue -= 1
                 If m_CountDownValue <= 0 Then
+                    m_PackageWriteResult = False
                     Exit For
                 End If
                 Thread.Sleep(3000)
