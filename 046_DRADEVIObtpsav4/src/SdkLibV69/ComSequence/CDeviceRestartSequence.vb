@@ -201,8 +201,9 @@ Namespace SdkLibV69.ComSequence
                     Dim msgBox As New CMessageBox
                     ' progressSuspend and progressResume dereference m_Parent, so Parent must be
                     ' set before a Full or NearFull status can be reached.
-                    progressResume()
+                    progressSuspend()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    progressResume()
                     Return False
                 End If
 
