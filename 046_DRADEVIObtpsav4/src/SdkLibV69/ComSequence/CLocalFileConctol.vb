@@ -418,6 +418,9 @@ Public Class CLocalFileConctol
 
 
         Dim backupContainer = CBackupDataFactory.LoadFromFileWithCrypto(_FileName, cryptoKey)
+        If backupContainer Is Nothing Then
+            Return Nothing
+        End If
         ' Returns the first entry's device as loaded. GetDeviceData is the variant that returns
         ' Nothing for an empty or partial container.
         Return backupContainer.MfpDataList(0).IntegratedMfpData.Device
