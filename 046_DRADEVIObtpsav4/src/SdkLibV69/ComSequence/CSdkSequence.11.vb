@@ -336,6 +336,12 @@ Namespace SdkLibV69.ComSequence
                 Next
                 Return True
             Catch ex As Exception
+                Try
+                    If (System.IO.File.Exists(authDataFile)) Then
+                        System.IO.File.Delete(authDataFile)
+                    End If
+                Catch ex2 As Exception
+                End Try
                 log("SetUserAuthData", False, "Exception")
                 Return False
             Finally
@@ -464,6 +470,12 @@ Namespace SdkLibV69.ComSequence
                 Return True
             Catch ex As Exception
                 Dim errMessage As String = ex.Message
+                Try
+                    If (System.IO.File.Exists(certDataFile)) Then
+                        System.IO.File.Delete(certDataFile)
+                    End If
+                Catch ex2 As Exception
+                End Try
                 log("WriteAbbrSmime", False, "Exception")
                 Return False
             Finally
