@@ -79,11 +79,11 @@ Namespace SdkLibV69.ComSequence
                             Continue For
                         End If
                         ' 認証装置のミックス の場合は、登録されているデータの認証方法に応じる。
-                        AuthDataType = ConvertAuthDataType(AuthDataType, deleteUserInfo.UserAuthData.AuthDataType)
+                        Dim userAuthDataType As CAuthDeviceSetting.AuthDataTypeEnum = ConvertAuthDataType(AuthDataType, deleteUserInfo.UserAuthData.AuthDataType)
 
                         'デバイスからユーザー認証を取得する場合、取得データの認証方法を使用する
                         'どれにも当てはまらない場合は削除処理に移行しない 
-                        Select Case AuthDataType
+                        Select Case userAuthDataType
                             Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                                 tmpAuthType = "BiometricAuth"
                             Case CAuthDeviceSetting.AuthDataTypeEnum.Felica,
