@@ -180,7 +180,7 @@ Namespace SdkLibV69.ComSequence
                         If CMessageUtility.IsAck(responseMessage, m_MessageNamespace) Then
                             intExecutedCount += 1
                             If _isTrackTypePasswordOnly Then
-                                log("RegistTrackSetting", True, _trackinfo.TrackSetting.TrackPassword)
+                                log("RegistTrackSetting", True, _trackinfo.TrackSetting.TrackID)
                             Else
                                 log("RegistTrackSetting", True, _trackinfo.TrackSetting.TrackName)
                             End If
@@ -197,7 +197,7 @@ Namespace SdkLibV69.ComSequence
                             End If
 
                             If _isTrackTypePasswordOnly Then
-                                log("RegistTrackSetting", False, _trackinfo.TrackSetting.TrackPassword)
+                                log("RegistTrackSetting", False, _trackinfo.TrackSetting.TrackID)
                             Else
                                 log("RegistTrackSetting", False, _trackinfo.TrackSetting.TrackName)
                             End If
@@ -292,7 +292,7 @@ Namespace SdkLibV69.ComSequence
 
                     If CMessageUtility.IsAck(responseMessage, m_MessageNamespace) Then
                         If _isTrackTypePasswordOnly Then
-                            log("RegistTrackSetting", True, _trackinfo.TrackSetting.TrackPassword)
+                            log("RegistTrackSetting", True, _trackinfo.TrackSetting.TrackID)
                         Else
                             log("RegistTrackSetting", True, _trackinfo.TrackSetting.TrackName)
                         End If
@@ -308,7 +308,7 @@ Namespace SdkLibV69.ComSequence
                         End If
 
                         If _isTrackTypePasswordOnly Then
-                            log("RegistTrackSetting", False, _trackinfo.TrackSetting.TrackPassword)
+                            log("RegistTrackSetting", False, _trackinfo.TrackSetting.TrackID)
                         Else
                             log("RegistTrackSetting", False, _trackinfo.TrackSetting.TrackName)
                         End If
@@ -409,7 +409,7 @@ Namespace SdkLibV69.ComSequence
                         If CMessageUtility.IsAck(responseMessage, m_MessageNamespace) Then
                             intExecutedCount += 1
                             If _isTrackTypePasswordOnly Then
-                                log("RegistTrackSetting", True, _trackinfo.TrackSetting.TrackPassword)
+                                log("RegistTrackSetting", True, _trackinfo.TrackSetting.TrackID)
                             Else
                                 log("RegistTrackSetting", True, _trackinfo.TrackSetting.TrackName)
                             End If
@@ -425,7 +425,7 @@ Namespace SdkLibV69.ComSequence
                             End If
 
                             If _isTrackTypePasswordOnly Then
-                                log("RegistTrackSetting", False, _trackinfo.TrackSetting.TrackPassword)
+                                log("RegistTrackSetting", False, _trackinfo.TrackSetting.TrackID)
                             Else
                                 log("RegistTrackSetting", False, _trackinfo.TrackSetting.TrackName)
                             End If
@@ -527,6 +527,7 @@ Namespace SdkLibV69.ComSequence
 
                 '応答メッセージがAckかどうか
                 If (CMessageUtility.IsAck(strResponseMessage, m_MessageNamespace)) Then
+                    intExecutedCount = _TrackInfoCollection.Count
                     log("SetPackageData", True, GetMessageResource("TrackSetting"))
 
                 Else
@@ -570,7 +571,7 @@ Namespace SdkLibV69.ComSequence
             Dim timeoutCount As Integer = CSdkInstance.Fixed_TimeOut_Count
 
             Dim isDeleteBox As Boolean = False
-            Dim isAll As Boolean = True
+            Dim isAll As Boolean = False
             Dim _trackinfo As DataObjectV69.Device.UserAuth.CTrackInfo
 
             Dim strMessage As String = CResourceUtility.GetResourceMessage("DeleteTrackMsg")
