@@ -505,7 +505,7 @@ Namespace SdkLibV69.ComSequence
             '要求の生成
             MsgIn = String.Format(
                  "<AppReqConfirmConnect><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo></AppReqConfirmConnect>",
-                 m_DeviceManagementInfo.AdminInfo.Password, 60)
+                 System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password), 60)
 
             Dim iRetry As Integer = 0
             Dim iTimeOut As Integer = 0
@@ -547,7 +547,7 @@ Namespace SdkLibV69.ComSequence
             ' is cleared whatever the device answers.
             MsgIn = String.Format(
                  "<AppReqDisconnect><OperatorInfo><AuthKey>{0}</AuthKey><UserType>Admin</UserType><Password>{1}</Password></OperatorInfo></AppReqDisconnect>",
-                 m_AuthKey, m_DeviceManagementInfo.AdminInfo.Password)
+                 m_AuthKey, System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password))
 
             Dim iRetry As Integer = 0
             Dim iTimeOut As Integer = 0
