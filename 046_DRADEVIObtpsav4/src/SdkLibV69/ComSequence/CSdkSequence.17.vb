@@ -192,9 +192,11 @@ Partial Public MustInherit Class CSdkSequence
             Return True                                                             '返譜D"True"のみ
         Catch ex As Exception
             ' An exception from logging, the request, parsing, or a Nothing anywhere along
-            ' m_targetDevice.DeviceDataB02.DeviceAdminSetting ends here with False. m_Fault is not
-            ' updated, so it may still hold an earlier step's fault. If the request itself threw,
+            ' m_targetDevice.DeviceDataB02.DeviceAdminSetting ends here with False. m_Fault is
+            ' cleared and the exception is logged. If the request itself threw,
             ' m_Response still holds the previous step's reply.
+            m_Fault = Nothing
+            Me.myLogger.XmlLog("GetNetworkSetting_Bonjour_Error", ex.ToString())
             Return False
         End Try
     End Function
@@ -240,7 +242,9 @@ Partial Public MustInherit Class CSdkSequence
             End If
             Return True                                                             '返譜D"True"のみ
         Catch ex As Exception
-            ' Same exception rule as the Bonjour step: m_Fault is left untouched.
+            ' Same exception rule as the Bonjour step: m_Fault is cleared.
+            m_Fault = Nothing
+            Me.myLogger.XmlLog("GetNetworkSetting_Filtering_Error", ex.ToString())
             Return False
         End Try
     End Function
@@ -285,6 +289,8 @@ Partial Public MustInherit Class CSdkSequence
             End If
             Return True                                                             '返譜D"True"のみ
         Catch ex As Exception
+            m_Fault = Nothing
+            Me.myLogger.XmlLog("GetNetworkSetting_FtpClient_Error", ex.ToString())
             Return False
         End Try
     End Function
@@ -329,6 +335,8 @@ Partial Public MustInherit Class CSdkSequence
             End If
             Return True                                                             '返譜D"True"のみ
         Catch ex As Exception
+            m_Fault = Nothing
+            Me.myLogger.XmlLog("GetNetworkSetting_Ftpd_Error", ex.ToString())
             Return False
         End Try
     End Function
@@ -373,6 +381,8 @@ Partial Public MustInherit Class CSdkSequence
             End If
             Return True                                                             '返譜D"True"のみ
         Catch ex As Exception
+            m_Fault = Nothing
+            Me.myLogger.XmlLog("GetNetworkSetting_Ipp_Error", ex.ToString())
             Return False
         End Try
     End Function
@@ -417,6 +427,8 @@ Partial Public MustInherit Class CSdkSequence
             End If
             Return True                                                             '返譜D"True"のみ
         Catch ex As Exception
+            m_Fault = Nothing
+            Me.myLogger.XmlLog("GetNetworkSetting_Http_Error", ex.ToString())
             Return False
         End Try
     End Function
@@ -460,6 +472,8 @@ Partial Public MustInherit Class CSdkSequence
             End If
             Return True                                                             '返譜D"True"のみ
         Catch ex As Exception
+            m_Fault = Nothing
+            Me.myLogger.XmlLog("GetNetworkSetting_Ldap_Error", ex.ToString())
             Return False
         End Try
     End Function
@@ -504,6 +518,8 @@ Partial Public MustInherit Class CSdkSequence
             End If
             Return True                                                             '返譜D"True"のみ
         Catch ex As Exception
+            m_Fault = Nothing
+            Me.myLogger.XmlLog("GetNetworkSetting_Lpr_Error", ex.ToString())
             Return False
         End Try
     End Function
@@ -548,6 +564,8 @@ Partial Public MustInherit Class CSdkSequence
             End If
             Return True                                                             '返譜D"True"のみ
         Catch ex As Exception
+            m_Fault = Nothing
+            Me.myLogger.XmlLog("GetNetworkSetting_MailReceive_Error", ex.ToString())
             Return False
         End Try
     End Function
@@ -592,6 +610,8 @@ Partial Public MustInherit Class CSdkSequence
             End If
             Return True                                                             '返譜D"True"のみ
         Catch ex As Exception
+            m_Fault = Nothing
+            Me.myLogger.XmlLog("GetNetworkSetting_MailReceiveSmtp_Error", ex.ToString())
             Return False
         End Try
     End Function
@@ -636,6 +656,8 @@ Partial Public MustInherit Class CSdkSequence
             End If
             Return True                                                             '返譜D"True"のみ
         Catch ex As Exception
+            m_Fault = Nothing
+            Me.myLogger.XmlLog("GetNetworkSetting_MailSend_Error", ex.ToString())
             Return False
         End Try
     End Function
@@ -680,6 +702,8 @@ Partial Public MustInherit Class CSdkSequence
             End If
             Return True                                                             '返譜D"True"のみ
         Catch ex As Exception
+            m_Fault = Nothing
+            Me.myLogger.XmlLog("GetNetworkSetting_NetworkFax_Error", ex.ToString())
             Return False
         End Try
     End Function
@@ -724,6 +748,8 @@ Partial Public MustInherit Class CSdkSequence
             End If
             Return True                                                             '返譜D"True"のみ
         Catch ex As Exception
+            m_Fault = Nothing
+            Me.myLogger.XmlLog("GetNetworkSetting_Ntp_Error", ex.ToString())
             Return False
         End Try
     End Function
@@ -769,7 +795,9 @@ Partial Public MustInherit Class CSdkSequence
             End If
             Return True                                                             '返譜D"True"のみ
         Catch ex As Exception
-            ' As in every step, an exception returns False without setting m_Fault.
+            ' As in every step, an exception returns False and clears m_Fault.
+            m_Fault = Nothing
+            Me.myLogger.XmlLog("GetNetworkSetting_OpenApi_Error", ex.ToString())
             Return False
         End Try
     End Function
