@@ -331,7 +331,7 @@ Namespace SdkLibV69.ComSequence
                 & "<Password>{0}</Password>" _
                 & "</OperatorInfo>" _
                 & "<TimeOut>{1}</TimeOut>" _
-                & "</AppReqLogin>", m_DeviceManagementInfo.AdminInfo.Password, 60)
+                & "</AppReqLogin>", System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password), 60)
 
             Dim ictry As Integer = 0
             Dim tctry As Integer = 0
@@ -588,7 +588,7 @@ Namespace SdkLibV69.ComSequence
 
                 ' An ACK without a lock key counts as failure.
                 If m_LockKey Is Nothing OrElse "".Equals(m_LockKey) Then
-                    log("EnterDeviceLock", False, m_Fault.detail.Result.ErrorDetails)
+                    log("EnterDeviceLock", False)
                     Return False
                 End If
 
