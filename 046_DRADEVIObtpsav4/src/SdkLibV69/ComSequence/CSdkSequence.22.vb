@@ -405,21 +405,21 @@ Namespace SdkLibV69.ComSequence
                     myUserBoxInfo = _UserBoxList.Item(i)
 
                     ' BoxName fills both the owner UserName and the box Name, each passed through
-                    ' ToSafeHtml. Password is inserted as it stands.
+                    ' ToSafeHtml. Password is escaped with SecurityElement.Escape.
                     Req = String.Format("<AppReqCreateUserBox><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><OwnerInfo><UserType>Public</UserType><UserName>{2}</UserName><TrackID>1</TrackID></OwnerInfo><CreateCondition><Auto>true</Auto><OverWrite>false</OverWrite></CreateCondition><BoxInfo><BoxID>1</BoxID><BoxAttribute><Category>Functional</Category><Type>User</Type><Attribute>Public</Attribute></BoxAttribute><Name>{3}</Name><SearchKey>Other</SearchKey><GenFormatAutoCnv>{4}</GenFormatAutoCnv><SmbEncryption>{5}</SmbEncryption><Password>{6}</Password></BoxInfo></AppReqCreateUserBox>" _
                     , m_AuthKey, m_LockKey _
                     , CMessageUtility.ToSafeHtml(myUserBoxInfo.ComInf.BoxName) _
                     , CMessageUtility.ToSafeHtml(myUserBoxInfo.ComInf.BoxName) _
                     , myUserBoxInfo.GenFormatAutoCnv _
                     , myUserBoxInfo.SmbEncryption _
-                    , myUserBoxInfo.Password)
+                    , System.Security.SecurityElement.Escape(myUserBoxInfo.Password))
 
-                    ' The mask works only because this pattern is built from the same raw Password
+                    ' The mask works only because this pattern is built from the same escaped Password
                     ' that String.Format put into Req. If the password is ever escaped or
                     ' reformatted in the request, make the same change here, or the plain password
                     ' reaches the log. A Nothing or empty password becomes "<Password></Password>"
                     ' in both places and is still masked.
-                    myLogger.XmlLog("CreatePublicBox_In", Req.Replace("<Password>" + myUserBoxInfo.Password + "</Password>", "<Password>********</Password>"))
+                    myLogger.XmlLog("CreatePublicBox_In", Req.Replace("<Password>" + System.Security.SecurityElement.Escape(myUserBoxInfo.Password) + "</Password>", "<Password>********</Password>"))
 
                     Res = m_Req.Request("AppReqCreateUserBox", userinfoNum, iWait, Req)
 
@@ -524,12 +524,12 @@ Namespace SdkLibV69.ComSequence
                     , CMessageUtility.ToSafeHtml(myUserBoxInfo.ComInf.BoxName) _
                     , myUserBoxInfo.GenFormatAutoCnv _
                     , myUserBoxInfo.SmbEncryption _
-                    , myUserBoxInfo.Password)
+                    , System.Security.SecurityElement.Escape(myUserBoxInfo.Password))
 
-                    ' Keep this mask built from the same Password value that String.Format placed
+                    ' Keep this mask built from the same escaped Password value that String.Format placed
                     ' in Req. Otherwise the pattern stops matching and the real password is
                     ' logged.
-                    myLogger.XmlLog("CreatePublicBox_In", Req.Replace("<Password>" + myUserBoxInfo.Password + "</Password>", "<Password>********</Password>"))
+                    myLogger.XmlLog("CreatePublicBox_In", Req.Replace("<Password>" + System.Security.SecurityElement.Escape(myUserBoxInfo.Password) + "</Password>", "<Password>********</Password>"))
 
                     Res = m_Req.Request("AppReqCreateUserBox", userinfoNum, iWait, Req)
 
