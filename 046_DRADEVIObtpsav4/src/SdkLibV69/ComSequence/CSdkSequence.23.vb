@@ -141,9 +141,9 @@ Namespace SdkLibV69.ComSequence
                     End Select
 
                     If tmpTaskString.Equals("") OrElse UserInfo.UserAuthData.AuthData Is Nothing Then
-                        If UserInfo.UserAuthData.AuthData.Length > 0 AndAlso UserInfo.UserAuthData.AuthData2 IsNot Nothing Then
+                        If UserInfo.UserAuthData.AuthData IsNot Nothing AndAlso UserInfo.UserAuthData.AuthData.Length > 0 AndAlso UserInfo.UserAuthData.AuthData2 IsNot Nothing Then
                             'Do Nothing
-                        ElseIf UserInfo.UserAuthData.AuthData2.Length > 0 Then
+                        ElseIf UserInfo.UserAuthData.AuthData2 IsNot Nothing AndAlso UserInfo.UserAuthData.AuthData2.Length > 0 Then
                             'Do Nothing
                         Else
                             Continue For
@@ -204,20 +204,22 @@ Namespace SdkLibV69.ComSequence
                     ' the closing tag match the opening one, so "<AuthKey>abc</AuthKey>" is logged
                     ' as "<AuthKey>***</AuthKey>".
                     myLogger.XmlLog("WriteUserAuthData_with_UserInfoCollection_In", Regex.Replace(Request, "<(AuthKey|LockKey)>[^<]*</\1>", "<$1>***</$1>"))
-                    Response = m_Req.Request("AppReqSetUserAuthData", HeaderValue, Const_TimeOut, Request, FilePath, isSuccess)
-                    myLogger.XmlLog("WriteUserAuthData_with_UserInfoCollection_Out", Response)
-                    m_Response = Response
-
-                    myLogger.log(FilePath, "WriteUserAuthData_with_UserInfoCollection_AttachmentFile", "")
-
-                    ' The temporary file is removed after each request, whatever the outcome. A
-                    ' failed delete is ignored, so it never turns a written user into a failure.
                     Try
-                        If File.Exists(FilePath) Then
-                            File.Delete(FilePath)
-                        End If
-                    Catch ex As Exception
+                        Response = m_Req.Request("AppReqSetUserAuthData", HeaderValue, Const_TimeOut, Request, FilePath, isSuccess)
+                        myLogger.XmlLog("WriteUserAuthData_with_UserInfoCollection_Out", Response)
+                        m_Response = Response
 
+                        myLogger.log(FilePath, "WriteUserAuthData_with_UserInfoCollection_AttachmentFile", "")
+                    Finally
+                        ' The temporary file is removed after each request, whatever the outcome. A
+                        ' failed delete is ignored, so it never turns a written user into a failure.
+                        Try
+                            If File.Exists(FilePath) Then
+                                File.Delete(FilePath)
+                            End If
+                        Catch ex As Exception
+
+                        End Try
                     End Try
 
                     If CMessageUtility.IsAck(Response, m_MessageNamespace) Then
