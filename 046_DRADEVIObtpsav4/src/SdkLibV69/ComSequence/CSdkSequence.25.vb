@@ -174,6 +174,7 @@ Partial Public MustInherit Class CSdkSequence
 
         ' Unpacks into the same folder that holds the archives.
         CZipUtility.ExtractZip(m_szWsdlZipFile, m_DataFolder + "\Define\IT5Ph40Plugin\WSDL")
+        Return True
 
     End Function
 
@@ -305,7 +306,7 @@ Partial Public MustInherit Class CSdkSequence
             Return False
         Finally
             ' executedCount is assigned on every exit path, including exceptions.
-            executedCount = fileId
+            executedCount = If(requestDataTable Is Nothing, 0, requestDataTable.Count)
             ' すでにtmpファイルが存在する場合、削除する
             If System.IO.File.Exists(attachmentFile) Then
                 Try
@@ -403,7 +404,7 @@ Partial Public MustInherit Class CSdkSequence
         Catch ex As Exception
             Return False
         Finally
-            executedCount = fileId
+            executedCount = If(requestDataTable Is Nothing, 0, requestDataTable.Count)
             ' すでにtmpファイルが存在する場合、削除する
             If System.IO.File.Exists(attachmentFile) Then
                 Try
@@ -499,7 +500,7 @@ Partial Public MustInherit Class CSdkSequence
         Catch ex As Exception
             Return False
         Finally
-            executedCount = fileId
+            executedCount = If(requestDataTable Is Nothing, 0, requestDataTable.Count)
             ' すでにtmpファイルが存在する場合、削除する
             If System.IO.File.Exists(attachmentFile) Then
                 Try
