@@ -379,6 +379,7 @@ Namespace SdkLibV69.ComSequence
                     Me.log("DeletePackageData", False, GetMessageResource("TrackSetting"))
                     Return False
                 End If
+                i = _TrackInfoCollection.Count
                 bRet = True
             Catch ex As Exception
                 bRet = False
@@ -487,6 +488,7 @@ Namespace SdkLibV69.ComSequence
                     Me.log("DeletePackageData", False, GetMessageResource("UserSetting"))
                     Return False
                 End If
+                i = _UserInfoCollection.Count
                 bRet = True
             Catch ex As Exception
                 bRet = False
@@ -603,7 +605,7 @@ Namespace SdkLibV69.ComSequence
                 If (Utility.CMessageUtility.IsAck(strRes, Me.m_MessageNamespace)) Then
 
                     'ロギング
-                    Me.log("DeltePackageData", True, GetMessageResource("UserAuthData"))
+                    Me.log("DeletePackageData", True, GetMessageResource("UserAuthData"))
                 Else
                     Me.m_Fault = Utility.CMessageUtility.GetFault(strRes, Me.m_MessageNamespace)
                     GetOpenApiError()
