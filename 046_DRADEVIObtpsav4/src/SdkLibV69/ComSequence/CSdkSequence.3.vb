@@ -133,7 +133,7 @@ Namespace SdkLibV69.ComSequence
             Const id As Integer = 0
             Const DataKind As Integer = 0
 
-            If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.SystemPermanentSetting Is Nothing Then Return True
+            If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel Is Nothing Then Return True
 
             Try
 
