@@ -292,8 +292,10 @@ Namespace SdkLibV69.ComSequence
                         If reached < length Then Exit For
 
                     Else
-                        ' Unlike the Scan loop, a refused Fax page returns False without storing a
-                        ' fault or logging a warning.
+                        ' As in the Scan loop, a refused Fax page stores the fault, logs a warning
+                        ' and returns False.
+                        m_Fault = CMessageUtility.GetFault(resString, m_MessageNamespace)
+                        GetOpenApiError()  'output warning to log
                         Return False
                     End If
 				Next
