@@ -118,11 +118,15 @@ Partial Public MustInherit Class CSdkSequence
                             'NAck-------------------------------------------
                             'レスポンスのフォールトを解析し、メンバに格納
                             '-----------------------------------------------
-                            m_Fault = CMessageUtility.GetFault(strRes, m_MessageNamespace)
-                            ' m_Fault is assigned before this call, and here the fault parse is
-                            ' not guarded. An exception while parsing skips the False return and
-                            ' falls into the per-user catch.
-                            GetOpenApiError()
+                            Try
+                                m_Fault = CMessageUtility.GetFault(strRes, m_MessageNamespace)
+                                ' m_Fault is assigned before this call, and the fault parse is
+                                ' guarded, so an exception while parsing still reaches the False
+                                ' return.
+                                GetOpenApiError()
+                            Catch exFault As Exception
+
+                            End Try
                             log("GetUserAuthData", False)
 
                             '処理失敗時にはFalseを返す
@@ -235,8 +239,12 @@ Partial Public MustInherit Class CSdkSequence
                             'NAck-------------------------------------------
                             'レスポンスのフォールトを解析し、メンバに格納
                             '-----------------------------------------------
-                            m_Fault = CMessageUtility.GetFault(strRes, m_MessageNamespace)
-                            GetOpenApiError()
+                            Try
+                                m_Fault = CMessageUtility.GetFault(strRes, m_MessageNamespace)
+                                GetOpenApiError()
+                            Catch exFault As Exception
+
+                            End Try
                             log("GetUserAuthData", False)
 
                             '処理失敗時にはFalseを返す
