@@ -92,6 +92,7 @@ Namespace SdkLibV69.ComSequence
                 ' Any exception from building, logging or sending ends here with False. m_Fault is
                 ' not set on this path, and m_Response is only updated if the request returned
                 ' first.
+                log("WriteNetworkFtpClient", False)
                 Return False
             End Try
             Return True
@@ -252,7 +253,7 @@ Namespace SdkLibV69.ComSequence
                     Return False
                 End If
             Catch ex As Exception
-                ' Unlike the FtpClient, Ftpd, Ipp and Http writes, an exception here is also
+                ' Unlike the Ftpd, Ipp and Http writes, an exception here is also
                 ' passed to log as a failure.
                 log("WriteNetworkLdap", False)
                 Return False
@@ -365,7 +366,7 @@ Namespace SdkLibV69.ComSequence
                 m_Response = response
 
                 If CMessageUtility.IsAck(response, m_MessageNamespace) Then
-                    log("WriteNetworkMailReceive", True)
+                    log("WriteNetworkMailReceiveSmtp", True)
                 Else
                     Try
                         'Implementation for get OpenAPI error
@@ -373,11 +374,11 @@ Namespace SdkLibV69.ComSequence
                         GetOpenApiError() 'エラー設定         
                     Catch ex2 As Exception
                     End Try
-                    log("WriteNetworkMailReceive", False)
+                    log("WriteNetworkMailReceiveSmtp", False)
                     Return False
                 End If
             Catch ex As Exception
-                log("WriteNetworkMailReceive", False)
+                log("WriteNetworkMailReceiveSmtp", False)
                 Return False
             End Try
             Return True
