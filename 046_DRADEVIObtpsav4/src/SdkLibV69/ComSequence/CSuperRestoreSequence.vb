@@ -391,7 +391,6 @@ Namespace SdkLibV69.ComSequence
                     If (myDialogResult = Windows.Forms.DialogResult.Cancel) Then
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
-                        RaiseEvent TaskEnd()
                         Exit Sub
                     Else
                         m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
@@ -451,7 +450,6 @@ Namespace SdkLibV69.ComSequence
                     If (myDialogResult = Windows.Forms.DialogResult.Cancel) Then
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
-                        RaiseEvent TaskEnd()
                         Exit Sub
                     Else
                         m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
@@ -462,7 +460,6 @@ Namespace SdkLibV69.ComSequence
                         LastError = ESDKLIBERROR.LOGIN
                         m_result = False
 
-                        RaiseEvent TaskEnd()
                         Exit Sub
                     End If
                 End If
@@ -478,7 +475,6 @@ Namespace SdkLibV69.ComSequence
                     LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     m_result = False
 
-                    RaiseEvent TaskEnd()
                     Exit Sub
                 End If
 
@@ -503,8 +499,10 @@ Namespace SdkLibV69.ComSequence
                     If (AuditLogStat = EAuditLogStatus.Full) Then
                         Dim MesDlg As CMessageBox
                         MesDlg = New CMessageBox()
-                        progressResume()
+                        progressSuspend()
                         CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                        progressResume()
+                        LastError = ESDKLIBERROR.USER_CANCEL
                         m_result = False
 
                         Exit Sub
