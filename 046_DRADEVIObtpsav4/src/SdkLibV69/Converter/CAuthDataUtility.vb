@@ -34,7 +34,7 @@ Namespace SdkLibV69.Converter
                     ' CInt requires AuthNo to be numeric by this point.
                     Dim _UserInfoB02 As CUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(_UserInfo.AuthUserSetting.AuthNo))
                     If _UserInfoB02 IsNot Nothing Then
-                        If _UserInfo.AuthUserSetting.Password.Equals(_UserInfoB02.AuthUserSetting.Password) Then
+                        If _UserInfo.AuthUserSetting.Password IsNot Nothing AndAlso _UserInfo.AuthUserSetting.Password.Equals(_UserInfoB02.AuthUserSetting.Password) Then
                             _UserInfo.AuthUserSetting.Password = Nothing
                         End If
                     End If
@@ -361,7 +361,7 @@ searchNext:
                     End If
                     Dim _TrackInfoB02 As CTrackInfo = device.DeviceDataB02.Authentication.TrackCollection.ItemByTrackID(CInt(_TrackInfo.TrackSetting.TrackID))
                     If _TrackInfoB02 IsNot Nothing Then
-                        If _TrackInfo.TrackSetting.TrackPassword.Equals(_TrackInfoB02.TrackSetting.TrackPassword) Then
+                        If _TrackInfo.TrackSetting.TrackPassword IsNot Nothing AndAlso _TrackInfo.TrackSetting.TrackPassword.Equals(_TrackInfoB02.TrackSetting.TrackPassword) Then
                             _TrackInfo.TrackSetting.TrackPassword = Nothing
                         End If
                     End If
