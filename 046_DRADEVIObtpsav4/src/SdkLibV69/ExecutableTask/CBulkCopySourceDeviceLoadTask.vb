@@ -76,8 +76,7 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits ComSequence.CSdkSequence :
     ''' 2014.10.01 PSA0019-624 PCからの一括登録と一括上書きを行った際のエラー分類について　SDK MSP
     ''' </remarks>
     Public Sub Execute() Implements IExecutableTask.Execute
-        ' Any exception is swallowed. In that case ExecuteResult keeps whatever value was last
-        ' assigned.
+        ' Any exception is swallowed. In that case ExecuteResult is False.
         Try
             Application.DoEvents()
             RaiseEvent NextProgress(10)
@@ -93,7 +92,9 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits ComSequence.CSdkSequence :
 
             ' MSP起動に必要なので、継ぎ足し
             ' sysobjectidをセット
-            m_targetDevice.SysObjectId = m_DeviceManagementInfo.SysObjectId
+            If m_targetDevice IsNot Nothing Then
+                m_targetDevice.SysObjectId = m_DeviceManagementInfo.SysObjectId
+            End If
 
             ' With local file management the device is never contacted. The result is the local
             ' file data, and ExecuteResult reports whether that file was found.
@@ -180,6 +181,7 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits ComSequence.CSdkSequence :
 
 
         Catch ex As Exception
+            m_ExecuteResult = False
         Finally
             ' TaskEnd is raised from Finally, so listeners are notified once per Execute even
             ' after an exception.
@@ -222,7 +224,7 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits ComSequence.CSdkSequence :
                 '-----修正　接続エラーで通信設定が表示されていなかった　SDK MSP
                 Call GetLastOpenApiError()
                 ' Only a password mismatch opens the communication settings dialog for a second
-                ' connect. Other connect failures do not stop here.
+                ' connect. Other connect failures stop here and are reported as CONNECT.
                 If LastOapError_ErrorDetails.Equals(ComSequence.COapError.PasswordMismatch) Then
                     commForm = New Gui.FCommunicationSetting
                     commForm.DeviceManagementInfoData = m_DeviceManagementInfo
@@ -231,6 +233,7 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits ComSequence.CSdkSequence :
                     Call progressSuspend()
                     If commForm.ShowDialog(m_Parent) = DialogResult.Cancel Then
                         Call progressResume()
+                        commForm.Dispose()
                         Me.LastError = ESDKLIBERROR.USER_CANCEL
                         Return False
                     End If
@@ -238,12 +241,16 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits ComSequence.CSdkSequence :
                     ' The settings edited in the dialog replace the management info used by the
                     ' following Connect, Login and load calls.
                     m_DeviceManagementInfo = commForm.DeviceManagementInfoData
+                    commForm.Dispose()
                     ' A second connect failure is reported as CONNECT, which maps to
                     ' EErrorCode.CONNECT in Finally.
                     If Not Me.Connect(m_DeviceManagementInfo) Then
                         Me.LastError = ESDKLIBERROR.CONNECT
                         Return False
                     End If
+                Else
+                    Me.LastError = ESDKLIBERROR.CONNECT
+                    Return False
                 End If
             End If
 
@@ -268,6 +275,7 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits ComSequence.CSdkSequence :
                     ' ConfirmedSsl is set only after the user answers Yes.
                     m_DeviceManagementInfo.OpenApiInfo.ConfirmedSsl = True
                 Else
+                    frmSSLWarning.Dispose()
                     Call progressResume()
                     ' n802　SSl確認キャンセルで処理中止
                     Me.LastError = ESDKLIBERROR.USER_CANCEL
@@ -290,10 +298,12 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits ComSequence.CSdkSequence :
                 frm.ModelName = m_DeviceManagementInfo.ModelName
                 If frm.ShowDialog(m_Parent) <> DialogResult.OK Then
                     ' キャンセルされた場合処理を移行しない
+                    frm.Dispose()
                     Call progressResume()
                     Me.LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 End If
+                frm.Dispose()
 
                 ' フォームの表示終了後にメインフォームを操作可能にする
                 Call progressResume()
@@ -320,6 +330,7 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits ComSequence.CSdkSequence :
                     Call progressSuspend()
                     If frm.ShowDialog(m_Parent) = DialogResult.Cancel Then
                         ' フォームの表示終了後にメインフォームを操作可能にする
+                        frm.Dispose()
                         Call progressResume()
                         Me.LastError = ESDKLIBERROR.USER_CANCEL
                         Return False
@@ -327,6 +338,7 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits ComSequence.CSdkSequence :
                     ' The password entered in the dialog is carried into the second login attempt
                     ' through the replaced management info.
                     m_DeviceManagementInfo = frm.DeviceManagementInfo
+                    frm.Dispose()
                     ' フォームの表示終了後にメインフォームを操作可能にする
                     Call progressResume()
                     ' 画面表示されると0.591が取れず、Forループ初期値を1から0に変更　SDK MSP
@@ -409,6 +421,7 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits ComSequence.CSdkSequence :
             ' success too.
             Return True
         Catch ex As Exception
+            m_ErrorCode = IExecutableTask.EErrorCode.OTHER
         Finally
             ' ボックスdb管理は廃止したため不要となった
             Try
