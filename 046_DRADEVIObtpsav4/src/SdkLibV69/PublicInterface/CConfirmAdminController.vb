@@ -32,7 +32,7 @@ Namespace SdkLibV69.PublicInterface
         ''' </summary>
         ''' <remarks></remarks>
         Public Sub Execute()
-            Dim loadProgress As New FCommonProgress
+            Using loadProgress As New FCommonProgress
 
             'コントローラを任せ、自分自身はComProgressを返却するだけ
             loadProgress.ComExecutable = m_ComExecutable
@@ -41,6 +41,7 @@ Namespace SdkLibV69.PublicInterface
             ' blocks until the dialog closes.
             Application.DoEvents()
             loadProgress.ShowDialog()
+            End Using
 
 
         End Sub
