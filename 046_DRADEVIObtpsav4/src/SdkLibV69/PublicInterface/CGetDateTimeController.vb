@@ -58,6 +58,7 @@ Namespace SdkLibV69.PublicInterface
             ' Blocks until the progress dialog closes. The dialog is owned by the form given to
             ' the constructor.
             loadProgress.ShowDialog(m_ParentForm)
+            loadProgress.Dispose()
 
         End Sub
 
