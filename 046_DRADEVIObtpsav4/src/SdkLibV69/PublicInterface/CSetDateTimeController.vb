@@ -35,7 +35,7 @@ Namespace SdkLibV69.PublicInterface
         ''' </summary>
         ''' <remarks></remarks>
         Public Sub Execute()
-            Dim loadProgress As New FCommonProgress
+            Using loadProgress As New FCommonProgress
 
             'コントローラを任せ、自分自身はComProgressを返却するだけ
             loadProgress.ComExecutable = m_ComExecutable
@@ -44,6 +44,7 @@ Namespace SdkLibV69.PublicInterface
             ' Blocks until the progress dialog closes. The dialog is owned by the form given to
             ' the constructor.
             loadProgress.ShowDialog(m_ParentForm)
+            End Using
 
 
         End Sub
