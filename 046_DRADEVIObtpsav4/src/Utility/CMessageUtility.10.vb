@@ -79,13 +79,12 @@ Namespace Utility
                         For Each subNode In nodes
                             tsiSetting = New Parameter.CTsiSetting
 
-                            ' A path starting with "//" searches the whole document even when
-                            ' called on subNode. So idx2 picks the idx2-th Tsi among every Tsi
-                            ' element in the document, not among this list's children. Past the
-                            ' end, Item returns Nothing and .Value throws into the Catch.
-                            tsiSetting.Destination = subNode.SelectNodes("//Tsi/Destination/text()", xmlNamespaceManager).Item(idx2).Value
-                            tsiSetting.Index = subNode.SelectNodes("//Tsi/Index/text()", xmlNamespaceManager).Item(idx2).Value
-                            xmlNode = subNode.SelectNodes("//Tsi/TsiInfo/text()", xmlNamespaceManager).Item(idx2)
+                            ' These paths are relative to subNode, so each entry reads only its
+                            ' own children. A missing Destination or Index element gives Nothing
+                            ' and the property access throws into the Catch.
+                            tsiSetting.Destination = subNode.SelectSingleNode("Destination", xmlNamespaceManager).InnerText
+                            tsiSetting.Index = subNode.SelectSingleNode("Index", xmlNamespaceManager).InnerText
+                            xmlNode = subNode.SelectSingleNode("TsiInfo/text()", xmlNamespaceManager)
                             If xmlNode IsNot Nothing Then
                                 tsiSetting.TsiInfo = xmlNode.Value
                             End If
@@ -118,12 +117,10 @@ Namespace Utility
                     For Each node In nodes
                         tsiSetting = New Parameter.CTsiSetting
 
-                        ' This uses the same whole-document search as the TsiConfiguration2 loop.
-                        ' idx starts again at 0, so it counts from the first Tsi in document
-                        ' order, whichever list that element sits in.
-                        tsiSetting.Destination = node.SelectNodes("//Tsi/Destination/text()", xmlNamespaceManager).Item(idx).Value
-                        tsiSetting.Index = node.SelectNodes("//Tsi/Index/text()", xmlNamespaceManager).Item(idx).Value
-                        xmlNode = node.SelectNodes("//Tsi/TsiInfo/text()", xmlNamespaceManager).Item(idx)
+                        ' These paths are relative to node, as in the TsiConfiguration2 loop.
+                        tsiSetting.Destination = node.SelectSingleNode("Destination", xmlNamespaceManager).InnerText
+                        tsiSetting.Index = node.SelectSingleNode("Index", xmlNamespaceManager).InnerText
+                        xmlNode = node.SelectSingleNode("TsiInfo/text()", xmlNamespaceManager)
                         If xmlNode IsNot Nothing Then
                             tsiSetting.TsiInfo = xmlNode.Value
                         End If
@@ -248,10 +245,8 @@ Namespace Utility
                 FileListStamp.RegistFileStampList.Clear()
 
                 For Each node As XmlNode In nodes
-                    ' "//Stamp" is evaluated against the whole document. SubNode is therefore the
-                    ' i-th Stamp anywhere, which matches the current node only while no other
-                    ' Stamp element comes before the StampList entries.
-                    SubNode = node.SelectNodes("//Stamp").Item(i)
+                    ' SubNode is the current StampList entry.
+                    SubNode = node
                     Dim val As New DataObjectV69.Device.AdminSetting.Permanent.Parameter.CRegistFileStamp()
                     Dim NodeXmlSerializer = New Xml.Serialization.XmlSerializer(GetType(DataObjectV69.Device.AdminSetting.Permanent.Parameter.CRegistFileStamp))
                     Dim NodeXmlObject = NodeXmlSerializer.Deserialize(New StringReader(SubNode.OuterXml))
