@@ -174,13 +174,13 @@ Partial Public Class CMessageUtility
                         If Not target.FaxConfiguration.IfaxMode.Capability Is Nothing Then
                             target.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                         End If
-                        target.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                        target.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                     End If
                 Case "Fax"
                     target.SendConfiguration.AddressInfo.FaxMode _
                         = abbr.SendConfiguration.AddressInfo.FaxMode
                     target.FaxConfiguration.FaxCommonMode _
-                        = abbr.FaxConfiguration.FaxCommonMode
+                        = abbr.FaxConfiguration.FaxCommonMode.Copy()
                     ' When the line is automatic, the explicit CommLine value is dropped so it is
                     ' not sent.
                     If target.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo Then
@@ -219,7 +219,7 @@ Partial Public Class CMessageUtility
                         target.FaxConfiguration.NetworkFaxMode = abbr.FaxConfiguration.NetworkFaxMode.Copy()
                     End If
                     If Not abbr.FaxConfiguration Is Nothing AndAlso Not abbr.FaxConfiguration.FaxCommonMode Is Nothing Then
-                        target.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                        target.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                     End If
             End Select
             
