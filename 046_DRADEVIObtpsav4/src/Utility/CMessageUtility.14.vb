@@ -109,7 +109,7 @@ Partial Public Class CMessageUtility
                                 ' pg.FaxConfiguration.IfaxMode.
                                 program.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                             End If
-                            program.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                            program.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy
                         End If
                     End If
                 Case "Fax"
@@ -117,7 +117,7 @@ Partial Public Class CMessageUtility
                     ' Unlike the network fax cases, Fax reads pg.FaxConfiguration without a
                     ' Nothing check. A Fax program without FaxConfiguration therefore ends in
                     ' empty text.
-                    program.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                    program.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy
                 Case "Ftp"
                     program.SendConfiguration.AddressInfo.FtpServerMode = pg.SendConfiguration.AddressInfo.FtpServerMode
                 Case "WebDav"
@@ -139,7 +139,7 @@ Partial Public Class CMessageUtility
                             program.FaxConfiguration.NetworkFaxMode = pg.FaxConfiguration.NetworkFaxMode.Copy
                         End If
                         If pg.FaxConfiguration.FaxCommonMode IsNot Nothing Then
-                            program.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                            program.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy
                         End If
                     End If
                 Case "Abbr"
