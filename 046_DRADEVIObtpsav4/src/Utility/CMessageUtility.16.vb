@@ -503,9 +503,9 @@ Namespace Utility
                     ' Only the children of the first Scan node are kept, wrapped in a bare <Scan>,
                     ' so attributes on the serialized root are not carried over.
                     strSerializedXml = "<Scan>" & tmpXmlDoc.SelectSingleNode("//Scan").InnerXml & "</Scan>"
-                    ' This replaces every "Setting" in the whole string, in tag names and in
-                    ' values alike. For example, ContentSettingList becomes ContentInfoList.
-                    strSerializedXml = strSerializedXml.Replace("Setting", "Info")
+                    ' This replaces "Setting" inside markup only, leaving text values as they
+                    ' are. For example, ContentSettingList becomes ContentInfoList.
+                    strSerializedXml = System.Text.RegularExpressions.Regex.Replace(strSerializedXml, "<[^>]*>", Function(m) m.Value.Replace("Setting", "Info"))
                     Return strSerializedXml
                 Else
                     ' An empty string tells the caller that none of the tracked parts changed, so
@@ -513,6 +513,7 @@ Namespace Utility
                     Return ""
                 End If
             Catch ex As Exception
+                Throw
             Finally
                 tmpXmlDoc = Nothing
                 nodes = Nothing
@@ -522,9 +523,7 @@ Namespace Utility
                 localScan = Nothing
             End Try
 
-            ' This line is reached only when the Try block throws. It returns the serialized text
-            ' with line breaks restored but without ArraySize tags or the Setting-to-Info
-            ' renaming.
+            ' This line is not reached, since every path in the Try block returns or throws.
             Return strSerializedXml
 
         End Function
