@@ -444,9 +444,6 @@ Partial Public Class CMessageUtility
         _Str.Append(String.Format("<ZoomDisplay>{0}</ZoomDisplay>", ToSafeHtml(PanelPermanentSetting.SoftKeySetting.ZoomDisplay)))
         _Str.Append(String.Format("<SlideMenuTheme>{0}</SlideMenuTheme>", ToSafeHtml(PanelPermanentSetting.SoftKeySetting.SlideMenuTheme)))
         _Str.Append("<SoftkeyList>")
-        ' The count is the constant 5 and does not depend on PanelSize.
-        _Str.Append(String.Format("<ArraySize>{0}</ArraySize>", 5))
-
         ' This is an exact Double comparison, so only a value equal to 10.1 selects the larger row
         ' count. A computed value such as 10.09999 falls into the Else branch.
         If PanelSize.Equals(10.1) Then
@@ -454,6 +451,8 @@ Partial Public Class CMessageUtility
         Else
             row = 4
         End If
+        ' The count is row + 1, the number of softkeys written below.
+        _Str.Append(String.Format("<ArraySize>{0}</ArraySize>", row + 1))
 
         ' The bound is inclusive. With PanelSize exactly 10.1, row is 5 and six softkeys are
         ' written (indexes 0 to 5). Otherwise row is 4 and five are written (0 to 4). SoftkeyList
