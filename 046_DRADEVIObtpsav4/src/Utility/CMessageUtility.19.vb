@@ -209,18 +209,18 @@ Namespace Utility
                 ' The enable flag picks the producer. With IP filtering on, the serializer output
                 ' is used and ArraySize elements are added below. With it off, the hand-built
                 ' packet-filter XML is used, which already carries its own ArraySize.
-                If target.IPFiltering.IsIPAddressFilteringEnable = True Then
-                    ' These assignments change the caller's object, not a copy. After this call
-                    ' the caller's IPFiltering has lost PacketFiltering (IP filtering on) or all
-                    ' four address lists (IP filtering off).
-                    target.IPFiltering.PacketFiltering = Nothing
-                    filteringData = CXmlSerializeUtility.GetSerializedXml(target.IPFiltering, GetType(DataObjectV69.Device.AdminSetting.Network.CIPFiltering), MessageNamespace)
+                Dim _TargetCopy As DataObjectV69.Device.AdminSetting.CDeviceNetworkSetting = target.Copy()
+                If _TargetCopy.IPFiltering.IsIPAddressFilteringEnable = True Then
+                    ' These assignments change a copy, so the caller's IPFiltering keeps
+                    ' PacketFiltering and all four address lists.
+                    _TargetCopy.IPFiltering.PacketFiltering = Nothing
+                    filteringData = CXmlSerializeUtility.GetSerializedXml(_TargetCopy.IPFiltering, GetType(DataObjectV69.Device.AdminSetting.Network.CIPFiltering), MessageNamespace)
                 Else
-                    target.IPFiltering.Admission = Nothing
-                    target.IPFiltering.Rejection = Nothing
-                    target.IPFiltering.IPv6Admission = Nothing
-                    target.IPFiltering.IPv6Rejection = Nothing
-                    filteringData = CMessageUtility.GetPacketFilteringData(target.IPFiltering)
+                    _TargetCopy.IPFiltering.Admission = Nothing
+                    _TargetCopy.IPFiltering.Rejection = Nothing
+                    _TargetCopy.IPFiltering.IPv6Admission = Nothing
+                    _TargetCopy.IPFiltering.IPv6Rejection = Nothing
+                    filteringData = CMessageUtility.GetPacketFilteringData(_TargetCopy.IPFiltering)
                 End If
 
                 _xmlDocument.LoadXml(filteringData)
@@ -574,8 +574,7 @@ Namespace Utility
             Dim _httpData As String
 
             ' The WebDAV password fields are cleared and overwritten below. Working on a copy
-            ' keeps the caller's setting intact, unlike the Filtering method, which edits its
-            ' target in place.
+            ' keeps the caller's setting intact, as the Filtering method also does.
             Dim _TargetCopy As DataObjectV69.Device.AdminSetting.CDeviceNetworkSetting = target.Copy()
             Dim _xmlRoot As System.Xml.XmlElement
             Dim _xmlParent As System.Xml.XmlNode
