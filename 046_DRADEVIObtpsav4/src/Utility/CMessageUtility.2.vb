@@ -45,18 +45,16 @@ Namespace Utility
                         Dim authcounter As Parameter.CAuthCounter = userLst(authIndex).AuthCounter
 
                         'Total
-                        targetnodes = doc.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterList")
-                        ' This check is made on the whole document, not on the current
-                        ' AuthCounter.
+                        targetnodes = xn.SelectSingleNode("TotalCounterList")
+                        ' This check is made on the current AuthCounter, not on the whole
+                        ' document.
                         If targetnodes IsNot Nothing Then
                             ' The old list is replaced, not merged, so counters from an earlier
                             ' reply are dropped for this user.
                             authcounter.TotalCounterList = Nothing
                             authcounter.TotalCounterList = New Parameter.CTypeCounterCollection
-                            ' The nth TotalCounterList is taken as belonging to the nth
-                            ' AuthCounter. That pairing holds only while every AuthCounter carries
-                            ' this list.
-                            Dim itemnodes As Xml.XmlNode = doc.SelectNodes("//AuthCounterList/AuthCounter/TotalCounterList").Item(iCounts)
+                            ' The TotalCounterList is taken from the current AuthCounter.
+                            Dim itemnodes As Xml.XmlNode = targetnodes
                             Dim iItems As Integer = 0
                             ' Enumerating an XmlNode walks its child nodes, one per counter entry.
                             For Each nodePart As Xml.XmlNode In itemnodes
@@ -126,15 +124,15 @@ Namespace Utility
                         End If
 
                         'Nin1TotalRate
-                        targetnodes = doc.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/Nin1TotalRate")
+                        targetnodes = xn.SelectSingleNode("TotalCounterData/Nin1TotalRate")
                         If targetnodes IsNot Nothing Then
-                            authcounter.TotalCounterData.Nin1TotalRate = targetnodes.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/Nin1TotalRate").InnerText
+                            authcounter.TotalCounterData.Nin1TotalRate = targetnodes.InnerText
                         End If
 
                         'DuplexTotalRate
-                        targetnodes = doc.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/DuplexTotalRate")
+                        targetnodes = xn.SelectSingleNode("TotalCounterData/DuplexTotalRate")
                         If targetnodes IsNot Nothing Then
-                            authcounter.TotalCounterData.DuplexTotalRate = targetnodes.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/DuplexTotalRate").InnerText
+                            authcounter.TotalCounterData.DuplexTotalRate = targetnodes.InnerText
                         End If
 
                         'OtherCounter
@@ -205,14 +203,14 @@ Namespace Utility
                         Dim trackcounter As Parameter.CTrackCounter = trackLst.Item(trackIndex).TrackCounter
 
                         'Total
-                        targetnodes = doc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterList")
+                        targetnodes = xn.SelectSingleNode("TotalCounterList")
                         If targetnodes IsNot Nothing Then
                             ' The existing list is replaced, so older counters for this track are
                             ' discarded.
                             trackcounter.TotalCounterList = Nothing
                             trackcounter.TotalCounterList = New Parameter.CTypeCounterCollection
-                            ' The nth list is paired with the nth TrackCounter by position.
-                            Dim itemnodes As Xml.XmlNode = doc.SelectNodes("//TrackCounterList/TrackCounter/TotalCounterList").Item(iCounts)
+                            ' The list is taken from the current TrackCounter.
+                            Dim itemnodes As Xml.XmlNode = targetnodes
                             Dim iItems As Integer = 0
                             For Each nodePart As Xml.XmlNode In itemnodes
                                 If nodePart.SelectSingleNode("Type") Is Nothing Then Continue For
@@ -279,15 +277,15 @@ Namespace Utility
                         End If
 
                         'Nin1TotalRate
-                        targetnodes = doc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/Nin1TotalRate")
+                        targetnodes = xn.SelectSingleNode("TotalCounterData/Nin1TotalRate")
                         If targetnodes IsNot Nothing Then
-                            trackcounter.TotalCounterData.Nin1TotalRate = targetnodes.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/Nin1TotalRate").InnerText
+                            trackcounter.TotalCounterData.Nin1TotalRate = targetnodes.InnerText
                         End If
 
                         'DuplexTotalRate
-                        targetnodes = doc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/DuplexTotalRate")
+                        targetnodes = xn.SelectSingleNode("TotalCounterData/DuplexTotalRate")
                         If targetnodes IsNot Nothing Then
-                            trackcounter.TotalCounterData.DuplexTotalRate = targetnodes.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/DuplexTotalRate").InnerText
+                            trackcounter.TotalCounterData.DuplexTotalRate = targetnodes.InnerText
                         End If
 
                         'OtherTrackCounter
