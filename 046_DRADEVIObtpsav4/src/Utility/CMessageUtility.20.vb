@@ -104,14 +104,15 @@ Partial Public Class CMessageUtility
             '*----------------------------------------------------------------------------------*
             '   DONT TOUCH THE CODE UNDER THIS COMMENT ></CS>
             '*----------------------------------------------------------------------------------*
-            If target.MailReceive.MailReceivePrint.CompulsionBox.IsEnable = False Then
+            Dim tmpTargetCopy As DataObjectV69.Device.AdminSetting.CDeviceNetworkSetting = target.Copy
+            If tmpTargetCopy.MailReceive.MailReceivePrint.CompulsionBox.IsEnable = False Then
                 ' The box number is blanked while the box is disabled, so only an enabled box
                 ' carries a number into the message.
-                target.MailReceive.MailReceivePrint.CompulsionBox.BoxDesignationNumber = Nothing
+                tmpTargetCopy.MailReceive.MailReceivePrint.CompulsionBox.BoxDesignationNumber = Nothing
             End If
 
             ' Create Serialized Xml.
-            strSerializedXml = CXmlSerializeUtility.GetSerializedXml(target.MailReceive, GetType(CMailReceive), MessageNamespace)
+            strSerializedXml = CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.MailReceive, GetType(CMailReceive), MessageNamespace)
 
             xmlDoc.LoadXml(strSerializedXml)
             namespaceManager = New XmlNamespaceManager(xmlDoc.NameTable)
@@ -415,12 +416,13 @@ Partial Public Class CMessageUtility
     Public Shared Function GetDeviceNetworkSetting_Smime(ByVal target As DataObjectV69.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String, ByVal IsPkiMode As Boolean) As String
         Try
             ' [Standard ID]:PSA_WebAPI_Base/Smime/V1.0/6.42
-            target.Smime.VerificationStrength.CN = Nothing
+            Dim tmpTargetCopy As DataObjectV69.Device.AdminSetting.CDeviceNetworkSetting = target.Copy
+            tmpTargetCopy.Smime.VerificationStrength.CN = Nothing
 
             ' Create Serialized Xml.
             Dim strSerializedXml As String
 
-            strSerializedXml = CXmlSerializeUtility.GetSerializedXml(target.Smime, GetType(CSmimeSetting), MessageNamespace)
+            strSerializedXml = CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.Smime, GetType(CSmimeSetting), MessageNamespace)
 
             Return strSerializedXml
         Catch ex As Exception
