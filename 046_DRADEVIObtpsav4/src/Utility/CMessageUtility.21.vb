@@ -42,9 +42,10 @@ Namespace Utility
 
         ''' <summary>
         ''' Builds the TcpipGeneral part of the message from a copy of target, leaving out every
-        ''' section that equals the one in targetOld. targetOld is changed too: IpsecSa entries
-        ''' removed from the copy are also removed from targetOld, so the two lists stay aligned by
-        ''' index. Returns Nothing if anything outside the inner Try fails.
+        ''' section that equals the one in targetOld. targetOld is changed too: IpsecSa, PfsInfo and
+        ''' ProtocolAssign entries removed from the copy for the active policies are also removed
+        ''' from targetOld, so the lists stay aligned by index. Returns Nothing if anything outside
+        ''' the inner Try fails.
         ''' </summary>
         Public Shared Function GetDeviceNetworkSetting_TcpipGeneral(ByVal target As CDeviceNetworkSetting, ByVal MessageNamespace As String, ByVal targetOld As CDeviceNetworkSetting) As String
 
@@ -184,14 +185,16 @@ Namespace Utility
                         targetDic.Clear()
 
                         For PfsInfoItem = targetPfsInfoDic.Count - 1 To 0 Step -1
-                            ' PfsInfo and ProtocolAssign entries are removed only from
-                            ' target_copy. targetOld keeps its full lists.
+                            ' PfsInfo and ProtocolAssign entries are removed from target_copy
+                            ' and targetOld alike, so both lists stay aligned by index.
                             target_copy.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(targetPfsInfoDic.Values.Item(PfsInfoItem))
+                            targetOld.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(targetPfsInfoDic.Values.Item(PfsInfoItem))
                         Next
                         targetPfsInfoDic.Clear()
 
                         For protocolitem = targetProtocolDic.Count - 1 To 0 Step -1
                             target_copy.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(targetProtocolDic.Values.Item(protocolitem))
+                            targetOld.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(targetProtocolDic.Values.Item(protocolitem))
                         Next
                         targetProtocolDic.Clear()
 
