@@ -20,8 +20,7 @@ Partial Public Class CMessageUtility
             ByVal sType As String, _
             ByVal DateTimeSetting As AdminSetting.Permanent.CDateTimeSetting) As Boolean
 
-        ' Nothing below ever assigns res, so it keeps its default of False whatever the parse
-        ' does.
+        ' res is set to True only once the parse completes; an exception leaves it False.
         Dim res As Boolean
 
         'xml parse start
@@ -134,6 +133,7 @@ Partial Public Class CMessageUtility
                     ExternalCertificateInfo.ValidEnd.Second = "0"
                 End If
             End If
+            res = True
         Catch ex As System.Exception
         End Try
 
@@ -181,9 +181,13 @@ Partial Public Class CMessageUtility
                 ' the Catch and returns False.
                 myDate = New DateTime(CInt(.Year), CInt(.Month), CInt(.Day), CInt(.Hour), CInt(.Minute), CInt(.Second))
                 deviceminute = DateTimeSetting.ComDateTime.TimeZone2.Minute
-                ' Only "30" is turned into a fraction here.
+                ' The minutes are turned into their decimal fraction of an hour, as for the local zone.
                 If deviceminute = "30" Then
                     deviceminute = "5"
+                ElseIf deviceminute = "45" Then
+                    deviceminute = "75"
+                ElseIf deviceminute = "15" Then
+                    deviceminute = "25"
                 End If
 
                 ' East offsets are subtracted to reach GMT, then the local offset is added.
@@ -191,13 +195,13 @@ Partial Public Class CMessageUtility
                     deviceGmt = String.Format("-{0}.{1}", DateTimeSetting.ComDateTime.TimeZone2.Hour, deviceminute)
                     ' Example: device EAST 9:00, local +05:30, device time 12:00 gives 12 - 9 +
                     ' 5.5 = 08:30.
-                    myDate = myDate.AddHours(CDbl(deviceGmt))
-                    myDate = myDate.AddHours(CDbl(localZone.Replace(":", ".")))
+                    myDate = myDate.AddHours(Double.Parse(deviceGmt, System.Globalization.CultureInfo.InvariantCulture))
+                    myDate = myDate.AddHours(Double.Parse(localZone.Replace(":", "."), System.Globalization.CultureInfo.InvariantCulture))
                 ElseIf DateTimeSetting.ComDateTime.TimeZone2.GmtDirection.ToUpper = "WEST" Then
                     ' West offsets are added to reach GMT, then the local offset is added.
                     deviceGmt = String.Format("{0}.{1}", DateTimeSetting.ComDateTime.TimeZone2.Hour, deviceminute)
-                    myDate = myDate.AddHours(CDbl(deviceGmt))
-                    myDate = myDate.AddHours(CDbl(localZone.Replace(":", ".")))
+                    myDate = myDate.AddHours(Double.Parse(deviceGmt, System.Globalization.CultureInfo.InvariantCulture))
+                    myDate = myDate.AddHours(Double.Parse(localZone.Replace(":", "."), System.Globalization.CultureInfo.InvariantCulture))
                 Else
                     ' An unknown direction leaves the date unchanged but still reports success.
                     Return True
