@@ -46,60 +46,60 @@ Namespace Utility
                 ' Enable is read without a presence check. If no Enable text node exists, Value is
                 ' read from Nothing, the exception lands in the Catch, and the method returns
                 ' False.
-                DeviceNetworkSetting.WebDav.Enable = xmlDoc.SelectSingleNode("//Enable/text()").Value
+                DeviceNetworkSetting.WebDav.Enable = sel.SelectSingleNode(".//Enable/text()").Value
 
                 ' CertificationCharSet and TimeOut are assigned on every call, whether or not
                 ' their elements are present.
-                DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(xmlDoc.SelectSingleNode("//CertificationCharSet/text()"))
-                DeviceNetworkSetting.WebDav.TimeOut = isNullStr(xmlDoc.SelectSingleNode("//TimeOut/text()"))
+                DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(sel.SelectSingleNode(".//CertificationCharSet/text()"))
+                DeviceNetworkSetting.WebDav.TimeOut = isNullStr(sel.SelectSingleNode(".//TimeOut/text()"))
 
                 ' From here on, each field is written only when its node is present, and an absent
                 ' node keeps the value already in the object. Password and PasswordEnable test for
                 ' the text node, so an empty element also keeps the old value. The checks from
                 ' PortNo onward test the element itself, so an empty element is still passed on to
                 ' isNullStr.
-                If (xmlDoc.SelectSingleNode("//Proxy/Password/text()") IsNot Nothing) Then
-                    DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(xmlDoc.SelectSingleNode("//Proxy/Password/text()"))
+                If (sel.SelectSingleNode(".//Proxy/Password/text()") IsNot Nothing) Then
+                    DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(sel.SelectSingleNode(".//Proxy/Password/text()"))
                 End If
 
-                If (xmlDoc.SelectSingleNode("//Proxy/PasswordEnable/text()") IsNot Nothing) Then
-                    DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(xmlDoc.SelectSingleNode("//Proxy/PasswordEnable/text()"))
+                If (sel.SelectSingleNode(".//Proxy/PasswordEnable/text()") IsNot Nothing) Then
+                    DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(sel.SelectSingleNode(".//Proxy/PasswordEnable/text()"))
                 End If
 
-                If (xmlDoc.SelectSingleNode("//Proxy/PortNo") IsNot Nothing) Then
-                    DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(xmlDoc.SelectSingleNode("//Proxy/PortNo/text()"))
+                If (sel.SelectSingleNode(".//Proxy/PortNo") IsNot Nothing) Then
+                    DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(sel.SelectSingleNode(".//Proxy/PortNo/text()"))
                 End If
 
-                If (Not xmlDoc.SelectSingleNode("//Proxy/ServerAddress") Is Nothing) Then
-                    DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(xmlDoc.SelectSingleNode("//Proxy/ServerAddress/text()"))
+                If (Not sel.SelectSingleNode(".//Proxy/ServerAddress") Is Nothing) Then
+                    DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(sel.SelectSingleNode(".//Proxy/ServerAddress/text()"))
                 End If
 
-                If (Not xmlDoc.SelectSingleNode("//Proxy/UserName") Is Nothing) Then
-                    DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(xmlDoc.SelectSingleNode("//Proxy/UserName/text()"))
+                If (Not sel.SelectSingleNode(".//Proxy/UserName") Is Nothing) Then
+                    DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(sel.SelectSingleNode(".//Proxy/UserName/text()"))
                 End If
 
-                If (Not xmlDoc.SelectSingleNode("//ChunkSend") Is Nothing) Then
-                    DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(xmlDoc.SelectSingleNode("//ChunkSend/text()"))
+                If (Not sel.SelectSingleNode(".//ChunkSend") Is Nothing) Then
+                    DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(sel.SelectSingleNode(".//ChunkSend/text()"))
                 End If
 
-                If (Not xmlDoc.SelectSingleNode("//VerificationStrength/ExpirationDate") Is Nothing) Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/ExpirationDate/text()"))
+                If (Not sel.SelectSingleNode(".//VerificationStrength/ExpirationDate") Is Nothing) Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = isNullStr(sel.SelectSingleNode(".//VerificationStrength/ExpirationDate/text()"))
                 End If
 
-                If (Not xmlDoc.SelectSingleNode("//VerificationStrength/CN") Is Nothing) Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/CN/text()"))
+                If (Not sel.SelectSingleNode(".//VerificationStrength/CN") Is Nothing) Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(sel.SelectSingleNode(".//VerificationStrength/CN/text()"))
                 End If
 
-                If (Not xmlDoc.SelectSingleNode("//VerificationStrength/KeyDirections") Is Nothing) Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/KeyDirections/text()"))
+                If (Not sel.SelectSingleNode(".//VerificationStrength/KeyDirections") Is Nothing) Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = isNullStr(sel.SelectSingleNode(".//VerificationStrength/KeyDirections/text()"))
                 End If
 
-                If (Not xmlDoc.SelectSingleNode("//VerificationStrength/Chain") Is Nothing) Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/Chain/text()"))
+                If (Not sel.SelectSingleNode(".//VerificationStrength/Chain") Is Nothing) Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(sel.SelectSingleNode(".//VerificationStrength/Chain/text()"))
                 End If
 
-                If (Not xmlDoc.SelectSingleNode("//VerificationStrength/LapseConfirmation") Is Nothing) Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/LapseConfirmation/text()"))
+                If (Not sel.SelectSingleNode(".//VerificationStrength/LapseConfirmation") Is Nothing) Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = isNullStr(sel.SelectSingleNode(".//VerificationStrength/LapseConfirmation/text()"))
                 End If
 
                 Return True
