@@ -70,17 +70,18 @@ Partial Public Class CMessageUtility
                         dsi = New DataObjectV69.Device.AdminSetting.Network.Parameter.CDnsServer
                         ' The path starts with "//", so it searches the whole document, not just
                         ' this Server. Item(intDnsi) takes the match at the counter's position, so
-                        ' each lookup depends on the loop count rather than on xmlNode.
+                        ' these two lookups depend on the loop count rather than on xmlNode.
                         dsi.Index = isNullStr(xmlNode.SelectNodes("//Server/Index/text()", nsmgr).Item(intDnsi))
                         dsi.IpAddress = isNullStr(xmlNode.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(intDnsi))
-                        ' Priority is optional; when the counter-th Priority text is absent the
+                        ' Priority is optional; when this Server has no Priority text the
                         ' property keeps its default.
-                        If xmlNode.SelectNodes("//Server/Priority/text()", nsmgr).Item(intDnsi) IsNot Nothing Then
-                            dsi.Priority = isNullStr(xmlNode.SelectNodes("//Server/Priority/text()", nsmgr).Item(intDnsi))
+                        If xmlNode.SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing Then
+                            dsi.Priority = isNullStr(xmlNode.SelectSingleNode("Priority/text()", nsmgr))
                         End If
                         .DNSServerList.Add(dsi.Copy)
                         intDnsi += 1
                     Next xmlNode
+                    Dim intDnsV4 As Integer = intDnsi
 
                     .DNSIpv6ServerList = Nothing '省略対応
                     .DNSIpv6ServerList = New DataObjectV69.Device.AdminSetting.Network.Parameter.CDNSIpv6ServerList
@@ -95,9 +96,9 @@ Partial Public Class CMessageUtility
                         intDnsi += 1
                     Next xmlNode
                     ' Pads DNSServerList with empty servers for each counter value still at or
-                    ' below 7, starting from where the loops above left the counter. For example,
-                    ' a counter of 6 adds two entries, and a counter of 8 or more adds none.
-                    For intDnsi = intDnsi To 7
+                    ' below 7, starting from the number of servers the first loop read. For example,
+                    ' a count of 6 adds two entries, and a count of 8 or more adds none.
+                    For intDnsi = intDnsV4 To 7
 
                         dsi = New DataObjectV69.Device.AdminSetting.Network.Parameter.CDnsServer
                         .DNSServerList.Add(dsi.Copy)
@@ -366,8 +367,8 @@ Partial Public Class CMessageUtility
                         wsi.Index = isNullStr(xmlNode.SelectNodes("//Server/Index/text()", nsmgr).Item(intWsi))
                         wsi.IpAddress = isNullStr(xmlNode.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(intWsi))
 
-                        If xmlNode.SelectNodes("//Server/Priority/text()", nsmgr).Item(intWsi) IsNot Nothing Then
-                            wsi.Priority = isNullStr(xmlNode.SelectNodes("//Server/Priority/text()", nsmgr).Item(intWsi))
+                        If xmlNode.SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing Then
+                            wsi.Priority = isNullStr(xmlNode.SelectSingleNode("Priority/text()", nsmgr))
                         End If
 
                         .WinsServerList.Add(wsi.Copy)
