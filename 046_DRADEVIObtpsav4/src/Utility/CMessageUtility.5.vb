@@ -319,99 +319,99 @@ Namespace Utility
                 End If
                 Node = XMLDocument.SelectSingleNode("//Panel/FaxDisplay")
                 If Node IsNot Nothing Then
-                    Node = XMLDocument.SelectSingleNode("//Panel/FaxDisplay/AddressType")
+                    Node = XMLDocument.SelectSingleNode("//Panel/FaxDisplay/AddressType/text()")
                     If Node IsNot Nothing Then
                         Panel.FaxDisplay.AddressType = Node.Value
                     End If
-                    Node = XMLDocument.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay")
+                    Node = XMLDocument.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay/text()")
                     If Node IsNot Nothing Then
                         Panel.FaxDisplay.AutoChangeReceiveDisplay = Node.Value
                     End If
-                    Node = XMLDocument.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay")
+                    Node = XMLDocument.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay/text()")
                     If Node IsNot Nothing Then
                         Panel.FaxDisplay.AutoChangeSendDisplay = Node.Value
                     End If
-                    Node = XMLDocument.SelectSingleNode("//Panel/FaxDisplay/Display")
+                    Node = XMLDocument.SelectSingleNode("//Panel/FaxDisplay/Display/text()")
                     If Node IsNot Nothing Then
                         Panel.FaxDisplay.Display = Node.Value
                     End If
-                    Node = XMLDocument.SelectSingleNode("//Panel/FaxDisplay/Page")
+                    Node = XMLDocument.SelectSingleNode("//Panel/FaxDisplay/Page/text()")
                     If Node IsNot Nothing Then
                         Panel.FaxDisplay.Page = Node.Value
                     End If
-                    Node = XMLDocument.SelectSingleNode("//Panel/FaxDisplay/SearchKey")
+                    Node = XMLDocument.SelectSingleNode("//Panel/FaxDisplay/SearchKey/text()")
                     If Node IsNot Nothing Then
                         Panel.FaxDisplay.SearchKey = Node.Value
                     End If
-                    Node = XMLDocument.SelectSingleNode("//Panel/FaxDisplay/WellUse")
+                    Node = XMLDocument.SelectSingleNode("//Panel/FaxDisplay/WellUse/text()")
                     If Node IsNot Nothing Then
                         Panel.FaxDisplay.WellUse = Node.Value
                     End If
                 End If
                 Node = XMLDocument.SelectSingleNode("//Panel/InitialMode")
                 If Node IsNot Nothing Then
-                    Node = XMLDocument.SelectSingleNode("//Panel/InitialMode/Copy")
+                    Node = XMLDocument.SelectSingleNode("//Panel/InitialMode/Copy/text()")
                     If Node IsNot Nothing Then
                         Panel.InitialMode.CopyInfo = Node.Value
                     End If
-                    Node = XMLDocument.SelectSingleNode("//Panel/InitialMode/Fax")
+                    Node = XMLDocument.SelectSingleNode("//Panel/InitialMode/Fax/text()")
                     If Node IsNot Nothing Then
                         Panel.InitialMode.Fax = Node.Value
                     End If
-                    Node = XMLDocument.SelectSingleNode("//Panel/InitialMode/Scan")
+                    Node = XMLDocument.SelectSingleNode("//Panel/InitialMode/Scan/text()")
                     If Node IsNot Nothing Then
                         Panel.InitialMode.Scan = Node.Value
                     End If
                 End If
                 Node = XMLDocument.SelectSingleNode("//Panel/NextJobReset")
                 If Node IsNot Nothing Then
-                    Node = XMLDocument.SelectSingleNode("//Panel/NextJobReset/Direction")
+                    Node = XMLDocument.SelectSingleNode("//Panel/NextJobReset/Direction/text()")
                     If Node IsNot Nothing Then
                         Panel.NextJobReset.Direction = Node.Value
                     End If
-                    Node = XMLDocument.SelectSingleNode("//Panel/NextJobReset/Send")
+                    Node = XMLDocument.SelectSingleNode("//Panel/NextJobReset/Send/text()")
                     If Node IsNot Nothing Then
                         Panel.NextJobReset.Send = Node.Value
                     End If
-                    Node = XMLDocument.SelectSingleNode("//Panel/NextJobReset/Staple")
+                    Node = XMLDocument.SelectSingleNode("//Panel/NextJobReset/Staple/text()")
                     If Node IsNot Nothing Then
                         Panel.NextJobReset.Staple = Node.Value
                     End If
                 End If
                 Node = XMLDocument.SelectSingleNode("//Panel/ScanDisplay")
                 If Node IsNot Nothing Then
-                    Node = XMLDocument.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay")
+                    Node = XMLDocument.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay/text()")
                     If Node IsNot Nothing Then
                         Panel.ScanDisplay.AddressTypeDisplay = Node.Value
                     End If
-                    Node = XMLDocument.SelectSingleNode("//Panel/ScanDisplay/Display")
+                    Node = XMLDocument.SelectSingleNode("//Panel/ScanDisplay/Display/text()")
                     If Node IsNot Nothing Then
                         Panel.ScanDisplay.Display = Node.Value
                     End If
-                    Node = XMLDocument.SelectSingleNode("//Panel/ScanDisplay/Page")
+                    Node = XMLDocument.SelectSingleNode("//Panel/ScanDisplay/Page/text()")
                     If Node IsNot Nothing Then
                         Panel.ScanDisplay.Page = Node.Value
                     End If
-                    Node = XMLDocument.SelectSingleNode("//Panel/ScanDisplay/SearchKey")
+                    Node = XMLDocument.SelectSingleNode("//Panel/ScanDisplay/SearchKey/text()")
                     If Node IsNot Nothing Then
                         Panel.ScanDisplay.SearchKey = Node.Value
                     End If
-                    Node = XMLDocument.SelectSingleNode("//Panel/ScanDisplay/WellUse")
+                    Node = XMLDocument.SelectSingleNode("//Panel/ScanDisplay/WellUse/text()")
                     If Node IsNot Nothing Then
                         Panel.ScanDisplay.WellUse = Node.Value
                     End If
                 End If
                 Node = XMLDocument.SelectSingleNode("//Panel/SystemAutoReset")
                 If Node IsNot Nothing Then
-                    Node = XMLDocument.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo")
+                    Node = XMLDocument.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo/text()")
                     If Node IsNot Nothing Then
                         Panel.SystemAutoReset.DefaultInfo = Node.Value
                     End If
-                    Node = XMLDocument.SelectSingleNode("//Panel/SystemAutoReset/Enable")
+                    Node = XMLDocument.SelectSingleNode("//Panel/SystemAutoReset/Enable/text()")
                     If Node IsNot Nothing Then
                         Panel.SystemAutoReset.Enable = Node.Value
                     End If
-                    Node = XMLDocument.SelectSingleNode("//Panel/SystemAutoReset/Time")
+                    Node = XMLDocument.SelectSingleNode("//Panel/SystemAutoReset/Time/text()")
                     If Node IsNot Nothing Then
                         Panel.SystemAutoReset.Time = Node.Value
                     End If
@@ -474,8 +474,15 @@ Namespace Utility
                 End If
                 NodeList = XMLDocument.SelectNodes("//SoftKeySetting/SoftkeyList/Softkey")
                 If NodeList IsNot Nothing Then
+                    Dim tSetting As DataObjectV69.Device.AdminSetting.Permanent.Parameter.CSoftKeySetting = Panel.SoftKeySetting
                     Panel.SoftKeySetting = Nothing
                     Panel.SoftKeySetting = New DataObjectV69.Device.AdminSetting.Permanent.Parameter.CSoftKeySetting()
+                    If tSetting IsNot Nothing Then
+                        Panel.SoftKeySetting.SlideMenu = tSetting.SlideMenu
+                        Panel.SoftKeySetting.Tenkey = tSetting.Tenkey
+                        Panel.SoftKeySetting.ZoomDisplay = tSetting.ZoomDisplay
+                        Panel.SoftKeySetting.SlideMenuTheme = tSetting.SlideMenuTheme
+                    End If
                     ' Every Softkey must have Key and Index children. If one is missing, InnerText
                     ' on Nothing throws and the method returns False; entries added so far stay in
                     ' the list.
@@ -841,25 +848,25 @@ Namespace Utility
                 GroupAffiliationAppList = New DataObjectV69.Device.AdminSetting.Permanent.CGroupAffiliationAppList()
                 For Each Node In Nodelist
                     groupaffiliationapp = New DataObjectV69.Device.AdminSetting.Permanent.Parameter.CGroupAffiliationApp()
-                    ' Each child here is optional. When fewer than count + 1 AppId elements exist,
-                    ' Item returns Nothing and AppId stays at its initial value. The same applies
+                    ' Each child here is optional. When the current element has no AppId text,
+                    ' AppId stays at its initial value. The same applies
                     ' to AppName and AppGroupIndex below.
-                    Dim appId As XmlNode = Node.SelectNodes("//GroupAffiliationApp/AppId", XNS).Item(count)
+                    Dim appId As XmlNode = Node.SelectSingleNode("AppId/text()", XNS)
                     If appId IsNot Nothing Then
                         '//AppIdが存在する場合、格納する。
-                        groupaffiliationapp.AppId = Node.SelectNodes("//GroupAffiliationApp/AppId/text()", XNS).Item(count).Value
+                        groupaffiliationapp.AppId = appId.Value
                     End If
 
-                    Dim appName As XmlNode = Node.SelectNodes("//GroupAffiliationApp/AppName", XNS).Item(count)
+                    Dim appName As XmlNode = Node.SelectSingleNode("AppName/text()", XNS)
                     If appName IsNot Nothing Then
                         '//AppNameが存在する場合、格納する。
-                        groupaffiliationapp.AppName = Node.SelectNodes("//GroupAffiliationApp/AppName/text()", XNS).Item(count).Value
+                        groupaffiliationapp.AppName = appName.Value
                     End If
 
-                    Dim appGroupIndex As XmlNode = Node.SelectNodes("//GroupAffiliationApp/AppGroupIndex", XNS).Item(count)
+                    Dim appGroupIndex As XmlNode = Node.SelectSingleNode("AppGroupIndex/text()", XNS)
                     If appGroupIndex IsNot Nothing Then
                         '//appGroupIndexが存在する場合、格納する。
-                        groupaffiliationapp.AppGroupIndex = Node.SelectNodes("//GroupAffiliationApp/AppGroupIndex/text()", XNS).Item(count).Value
+                        groupaffiliationapp.AppGroupIndex = appGroupIndex.Value
                     End If
 
                     GroupAffiliationAppList.Add(groupaffiliationapp)
