@@ -246,57 +246,57 @@ Namespace Utility
                     Return False
                 End If
 
-                nodes = doc.SelectSingleNode("//DateTime/Time/Year")
+                nodes = doc.SelectSingleNode("//DateTime/Time/Year/text()")
                 If nodes IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Year = nodes.Value
                 End If
 
-                nodes = doc.SelectSingleNode("//DateTime/Time/Month")
+                nodes = doc.SelectSingleNode("//DateTime/Time/Month/text()")
                 If nodes IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Month = nodes.Value
                 End If
 
-                nodes = doc.SelectSingleNode("//DateTime/Time/Day")
+                nodes = doc.SelectSingleNode("//DateTime/Time/Day/text()")
                 If nodes IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Day = nodes.Value
                 End If
 
-                nodes = doc.SelectSingleNode("//DateTime/Time/Hour")
+                nodes = doc.SelectSingleNode("//DateTime/Time/Hour/text()")
                 If nodes IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Hour = nodes.Value
                 End If
 
-                nodes = doc.SelectSingleNode("//DateTime/Time/Minute")
+                nodes = doc.SelectSingleNode("//DateTime/Time/Minute/text()")
                 If nodes IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Minute = nodes.Value
                 End If
 
-                nodes = doc.SelectSingleNode("//DateTime/Time/TimeZone2/Enable")
+                nodes = doc.SelectSingleNode("//DateTime/Time/TimeZone2/Enable/text()")
                 If nodes IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Enable = nodes.Value
                 End If
 
-                nodes = doc.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection")
+                nodes = doc.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection/text()")
                 If nodes IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.GmtDirection = nodes.Value
                 End If
 
-                nodes = doc.SelectSingleNode("//DateTime/Time/TimeZone2/Hour")
+                nodes = doc.SelectSingleNode("//DateTime/Time/TimeZone2/Hour/text()")
                 If nodes IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Hour = nodes.Value
                 End If
 
-                nodes = doc.SelectSingleNode("//DateTime/Time/TimeZone2/Minute")
+                nodes = doc.SelectSingleNode("//DateTime/Time/TimeZone2/Minute/text()")
                 If nodes IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Minute = nodes.Value
                 End If
 
-                nodes = doc.SelectSingleNode("//DateTime/SummerTime/Enable")
+                nodes = doc.SelectSingleNode("//DateTime/SummerTime/Enable/text()")
                 If nodes IsNot Nothing Then
                     SystemPermanentSetting.SummerTime.Enable = nodes.Value
                 End If
 
-                nodes = doc.SelectSingleNode("//DateTime/SummerTime/Value")
+                nodes = doc.SelectSingleNode("//DateTime/SummerTime/Value/text()")
                 If nodes IsNot Nothing Then
                     SystemPermanentSetting.SummerTime.Value = nodes.Value
                 End If
@@ -371,8 +371,8 @@ Namespace Utility
                 For Each subnode As XmlNode In nodes
 
                     protectCopyProgram = New KqClass.Device.AdminSetting.Permanent.Parameter.CProtectCopyProgram
-                    protectCopyProgram.KeyNo = subnode.SelectSingleNode("//ProtectCopyProgram/KeyNo/text()", nsmgr).Value
-                    protectCopyProgram.Lock = subnode.SelectSingleNode("//ProtectCopyProgram/Lock/text()", nsmgr).Value
+                    protectCopyProgram.KeyNo = subnode.SelectSingleNode("KeyNo/text()", nsmgr).Value
+                    protectCopyProgram.Lock = subnode.SelectSingleNode("Lock/text()", nsmgr).Value
                     OperationLevel.ProtectCopyProgramList.Add(protectCopyProgram)
                 Next
                 Return True
