@@ -220,7 +220,7 @@ Namespace Utility
             Try
                 Dim i As Integer = 0
 
-                xmlNodeList = xmlDoc.SelectNodes("//OutputTrayStatusList/FeedTrayStatus")
+                xmlNodeList = xmlDoc.SelectNodes("//FeedTrayStatusList/FeedTrayStatus")
                 ' The ByRef list is replaced by a new instance, which the caller sees after
                 ' return. On failure it holds the trays read before the error.
                 FeedTrayStatusList = Nothing
@@ -268,7 +268,7 @@ Namespace Utility
             Try
                 Dim i As Integer = 0
 
-                xmlNodeList = xmlDoc.SelectNodes("//Toner/TonerStatusList/OutputTrayStatus")
+                xmlNodeList = xmlDoc.SelectNodes("//OutputTrayStatusList/OutputTrayStatus")
                 ' The ByRef list is replaced, as for the feed trays.
                 OutputTrayStatusList = Nothing
                 OutputTrayStatusList = New Device.AdminInfo.PartStatus.COutputTrayStatusList
