@@ -576,12 +576,12 @@ Namespace Utility
                     SendJobInf.ScanConfiguration.IsThick = False
                     SendJobInf.ScanConfiguration.IsNegPosReverse = False
                     SendJobInf.ScanConfiguration.IsNoImageAreaErase = False
-                    Return True
+                Else
+                    Return False
                 End If
-                Return False
             End If
-            ' This is reached only when the reply has no ScanConfiguration, because the scan
-            ' branch above returns in both of its outcomes.
+            ' This is reached whether or not the reply has a ScanConfiguration, unless the scan
+            ' section failed to deserialize.
             node = doc.SelectSingleNode("//SendConfiguration")
             If node IsNot Nothing Then
                 serializer = New XmlSerializer(GetType(DRADEVIO.bt.psa.v4.DataObjectV69.Device.Address.Parameter.CSendConfiguration))
