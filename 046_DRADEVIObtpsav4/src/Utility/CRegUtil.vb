@@ -24,6 +24,7 @@ Public Class CRegUtil
         Dim rtn As String
         ' A missing value also gives "", since Convert.ToString of Nothing is an empty string.
         rtn = Convert.ToString(key.GetValue(DEBUG_KEY_NAME))
+        key.Close()
         Return rtn
 
     End Function
@@ -39,6 +40,7 @@ Public Class CRegUtil
         End If
         Dim rtn As String
         rtn = Convert.ToString(key.GetValue(RETRY_KEY_NAME))
+        key.Close()
         Return rtn
     End Function
     ''' <summary>
@@ -53,6 +55,7 @@ Public Class CRegUtil
         End If
         Dim rtn As String
         rtn = Convert.ToString(key.GetValue(DELAY_KEY_NAME))
+        key.Close()
         Return rtn
     End Function
     ''' <summary>
@@ -67,6 +70,7 @@ Public Class CRegUtil
         End If
         Dim rtn As String
         rtn = Convert.ToString(key.GetValue(FILE_WRITE_KEY_NAME))
+        key.Close()
         Return rtn
     End Function
 End Class
