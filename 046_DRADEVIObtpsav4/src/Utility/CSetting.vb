@@ -38,12 +38,14 @@ Public Class CSetting
             ' Reading the non-SSL port may itself write that port's default to the registry.
             tmpReqPort_NO_SSL = Convert.ToString(GetDevReqPort) 'Check If SSL port is equal to Non-SSL port then set SSL port manually to avoid Booting issue of PF in case user set SSL port equal to Non-SSL port
             If tmpReqPort.Equals(tmpReqPort_NO_SSL) Then
-                ' Only a clash at the default non-SSL port is changed; two equal custom ports are
-                ' returned unchanged.
-                If tmpReqPort.Equals(DEF_CALLBACK_PORT.ToString) Then
+                ' A clash moves the SSL port to its default, or to the non-SSL default when the
+                ' clash is at the SSL default.
+                If tmpReqPort.Equals(DEF_CALLBACK_PORT_SSL.ToString) Then
+                    tmpReqPort = DEF_CALLBACK_PORT.ToString
+                Else
                     tmpReqPort = DEF_CALLBACK_PORT_SSL.ToString
-                    reg.SetValue("DevReqPortSSL", tmpReqPort)
                 End If
+                reg.SetValue("DevReqPortSSL", tmpReqPort)
             End If
         End If
         Return Convert.ToInt32(tmpReqPort)
