@@ -537,7 +537,7 @@ Namespace Address
 
         Public Function IsEntry() As Boolean
             Select Case myEditFlag
-                Case CEnumDefine.EEditFlag.NotRegistered, CEnumDefine.EEditFlag.Added, CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.Edited, CEnumDefine.EEditFlag.Added, CEnumDefine.EEditFlag.Registered
                     Return True
                 Case Else
                     Return False
