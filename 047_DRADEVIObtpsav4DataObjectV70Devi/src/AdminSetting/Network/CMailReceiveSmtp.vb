@@ -171,13 +171,14 @@ Namespace AdminSetting.Network
 
 #Region "for Compatible"
         ''' <summary>
-        ''' Only the exact text "Off" reads False; SslType_Off merely supplies that text. Any other
-        ''' value reads True, and no exception is thrown. Writing stores "On" or "Off".
+        ''' Only the exact texts "Off" and "False" (the default) read False; SslType_Off merely
+        ''' supplies the first. Any other value reads True, and no exception is thrown. Writing
+        ''' stores "On" or "Off".
         ''' </summary>
         <XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                If Me.myEnable = SslType_Off Then
+                If Me.myEnable = SslType_Off OrElse Me.myEnable = "False" Then
                     Return False
                 End If
                 Return True
