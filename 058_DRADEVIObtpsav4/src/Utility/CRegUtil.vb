@@ -24,6 +24,7 @@ Namespace Utility
             ' A missing value also comes back as "", because Convert.ToString(Nothing) returns an
             ' empty string. Numeric registry values are returned as their text.
             Dim value As String = Convert.ToString(registryKey.GetValue(DEBUG_KEY_NAME))
+            registryKey.Close()
             Return value
         End Function
 
@@ -34,6 +35,7 @@ Namespace Utility
                 Return ""
             End If
             Dim value As String = Convert.ToString(registryKey.GetValue(RETRY_KEY_NAME))
+            registryKey.Close()
             Return value
         End Function
 
@@ -44,6 +46,7 @@ Namespace Utility
                 Return ""
             End If
             Dim value As String = Convert.ToString(registryKey.GetValue(DELAY_KEY_NAME))
+            registryKey.Close()
             Return value
         End Function
 
@@ -54,6 +57,7 @@ Namespace Utility
                 Return ""
             End If
             Dim value As String = Convert.ToString(registryKey.GetValue(FILE_WRITE_KEY_NAME))
+            registryKey.Close()
             Return value
         End Function
     End Class
