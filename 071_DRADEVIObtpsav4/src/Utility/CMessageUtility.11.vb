@@ -67,11 +67,11 @@ Partial Public Class CMessageUtility
                             ' serialized.
                             ProgramKey.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                         End If
-                        ProgramKey.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                        ProgramKey.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                     End If
                 Case "Fax"
                     ProgramKey.SendConfiguration.AddressInfo.FaxMode = pg.SendConfiguration.AddressInfo.FaxMode
-                    ProgramKey.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                    ProgramKey.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                 Case "Ftp"
                     ProgramKey.SendConfiguration.AddressInfo.FtpServerMode = pg.SendConfiguration.AddressInfo.FtpServerMode
                 Case "WebDav"
@@ -92,7 +92,7 @@ Partial Public Class CMessageUtility
                         ProgramKey.FaxConfiguration.NetworkFaxMode = pg.FaxConfiguration.NetworkFaxMode.Copy()
                     End If
                     If Not pg.FaxConfiguration Is Nothing AndAlso Not pg.FaxConfiguration.FaxCommonMode Is Nothing Then
-                        ProgramKey.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                        ProgramKey.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                     End If
                 Case "Abbr"
                     ProgramKey.SendConfiguration.AddressInfo.AbbrNo = pg.SendConfiguration.AddressInfo.AbbrNo

@@ -451,11 +451,8 @@ Namespace Utility
                 ' is nothing to send.
                 If harfHasen Then
                     strXML = "<Scan>" & searchDoc.SelectSingleNode("//Scan").InnerXml & "</Scan>"
-                    ' This is a plain text replacement over the whole fragment, so every "Setting"
-                    ' in element names and in values becomes "Info". An element named
-                    ' ContentSettingList goes out as ContentInfoList, and a subject text
-                    ' containing "Setting" changes too.
-                    strXML = strXML.Replace("Setting", "Info")
+                    ' "Setting" becomes "Info" inside the tags only; text values stay as they are.
+                    strXML = System.Text.RegularExpressions.Regex.Replace(strXML, "<[^>]*>", Function(m) m.Value.Replace("Setting", "Info"))
                     Return strXML
                 Else
                     strXML = ""

@@ -795,13 +795,14 @@ Namespace Utility
 
             Try
                 '値の存在しないCN情報を送信しない
-                target.Smime.VerificationStrength.CN = Nothing
+                Dim tmpTargetCopy As CDeviceNetworkSetting = target.Copy
+                tmpTargetCopy.Smime.VerificationStrength.CN = Nothing
                 '電子証明書設定対象の情報はIDのみの為、それ以外の情報は設定しない
                 '対象のDOインスタンスをXmlへシリアライズ
                 Dim result As String
-                ' CN is set to Nothing on target.Smime itself, not on a copy. The caller's object
+                ' CN is set to Nothing on tmpTargetCopy.Smime itself, not on a copy. The caller's object
                 ' keeps CN as Nothing after this call.
-                result = CXmlSerializeUtility.GetSerializedXml(target.Smime, GetType(CSmimeSetting), MessageNamespace)
+                result = CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.Smime, GetType(CSmimeSetting), MessageNamespace)
 
                 Return result
 

@@ -645,6 +645,7 @@ Namespace Utility
 
             Dim workstr As String
             workstr = Convert.ToString(keyRoot.GetValue(DEBUG_KEY_NAME))
+            keyRoot.Close()
 
             Return workstr
         End Function
@@ -658,6 +659,7 @@ Namespace Utility
 
             Dim workstr As String
             workstr = Convert.ToString(keyRoot.GetValue(RETRY_KEY_NAME))
+            keyRoot.Close()
 
             Return workstr
         End Function
@@ -671,6 +673,7 @@ Namespace Utility
 
             Dim workstr As String
             workstr = Convert.ToString(keyRoot.GetValue(DELAY_KEY_NAME))
+            keyRoot.Close()
 
             Return workstr
         End Function
@@ -684,6 +687,7 @@ Namespace Utility
 
             Dim workstr As String
             workstr = Convert.ToString(keyRoot.GetValue(FILE_WRITE_KEY_NAME))
+            keyRoot.Close()
 
             Return workstr
         End Function

@@ -340,12 +340,9 @@ Namespace Utility
                         Tsi.TsiConfiguration2.TsiList = New CTsiCollection
                         For Each node2 As XmlNode In nodeList2
                             tsiset = New CTsiSetting
-                            ' The path starts with "//", so it searches the whole document rather
-                            ' than node2; index2 picks the entry whose position matches this loop
-                            ' pass.
-                            tsiset.Destination = (node2.SelectNodes("//Tsi/Destination/text()", nsmgr)).Item(index2).Value
-                            tsiset.Index = (node2.SelectNodes("//Tsi/Index/text()", nsmgr)).Item(index2).Value
-                            TsiConfigurationxNd = (node2.SelectNodes("//Tsi/TsiInfo/text()", nsmgr)).Item(index2)
+                            tsiset.Destination = node2.SelectSingleNode("Destination", nsmgr).InnerText
+                            tsiset.Index = node2.SelectSingleNode("Index", nsmgr).InnerText
+                            TsiConfigurationxNd = node2.SelectSingleNode("TsiInfo/text()", nsmgr)
                             If Not TsiConfigurationxNd Is Nothing Then
                                 tsiset.TsiInfo = TsiConfigurationxNd.Value
                             End If
@@ -377,11 +374,9 @@ Namespace Utility
                     For Each node As XmlNode In nodeList
 
                         tsiset = New CTsiSetting
-                        ' As in the TsiConfiguration2 loop, "//Tsi" matches across the whole
-                        ' document, and index counts separately from index2, starting at 0.
-                        tsiset.Destination = (node.SelectNodes("//Tsi/Destination/text()", nsmgr)).Item(index).Value
-                        tsiset.Index = (node.SelectNodes("//Tsi/Index/text()", nsmgr)).Item(index).Value
-                        TsiConfigurationNode = (node.SelectNodes("//Tsi/TsiInfo/text()", nsmgr)).Item(index)
+                        tsiset.Destination = node.SelectSingleNode("Destination", nsmgr).InnerText
+                        tsiset.Index = node.SelectSingleNode("Index", nsmgr).InnerText
+                        TsiConfigurationNode = node.SelectSingleNode("TsiInfo/text()", nsmgr)
                         If Not TsiConfigurationNode Is Nothing Then
                             tsiset.TsiInfo = TsiConfigurationNode.Value
                         End If
@@ -458,7 +453,7 @@ Namespace Utility
                     ' "//Stamp" searches the whole document, not just node, so num selects the
                     ' matching Stamp by document position. For example, the third pass uses num =
                     ' 2 and takes the third Stamp element.
-                    NodeStamp = node.SelectNodes("//Stamp").Item(num)
+                    NodeStamp = node
                     stamp = New CRegistFileStamp
                     Dim serialization As System.Xml.Serialization.XmlSerializer = New System.Xml.Serialization.XmlSerializer(GetType(CRegistFileStamp))
                     Dim Obj As Object = serialization.Deserialize(New System.IO.StringReader(NodeStamp.OuterXml))

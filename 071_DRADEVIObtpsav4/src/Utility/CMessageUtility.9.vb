@@ -465,11 +465,11 @@ Namespace Utility
                             If newAbbr.FaxConfiguration.IfaxMode.Capability IsNot Nothing Then
                                 newAbbr.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                             End If
-                            newAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                            newAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         End If
                     Case "Fax"
                         newAbbr.SendConfiguration.AddressInfo.FaxMode = abbr.SendConfiguration.AddressInfo.FaxMode
-                        newAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                        newAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
 
                         ' noneであればCommLineにnullを入れる
                         If newAbbr.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo Then
@@ -508,7 +508,7 @@ Namespace Utility
                             newAbbr.FaxConfiguration.NetworkFaxMode = abbr.FaxConfiguration.NetworkFaxMode.Copy()
                         End If
                         If abbr.FaxConfiguration IsNot Nothing AndAlso abbr.FaxConfiguration.FaxCommonMode IsNot Nothing Then
-                            newAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                            newAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         End If
                 End Select
 
