@@ -230,14 +230,14 @@ Partial Public Class CMessageUtility
                                 '必須パラメータのため設定
                                 .FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                             End If
-                            .FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                            .FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         End If
 
                     Case "Fax"
                         .SendConfiguration.AddressInfo.FaxMode = abbr.SendConfiguration.AddressInfo.FaxMode
                         ' The Fax branch needs abbr.FaxConfiguration and FaxCommonMode non-null,
                         ' otherwise the result is "".
-                        .FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                        .FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         ' When the line is chosen automatically, CommLine is cleared so no
                         ' explicit line is sent.
                         If .FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo Then
@@ -277,7 +277,7 @@ Partial Public Class CMessageUtility
                             .FaxConfiguration.NetworkFaxMode = abbr.FaxConfiguration.NetworkFaxMode.Copy
                         End If
                         If abbr.FaxConfiguration IsNot Nothing AndAlso abbr.FaxConfiguration.FaxCommonMode IsNot Nothing Then
-                            .FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                            .FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         End If
 
                 End Select

@@ -63,11 +63,11 @@ Partial Public Class CMessageUtility
                         If Not pgCopy.FaxConfiguration.IfaxMode.Capability Is Nothing Then
                             pgCopy.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                         End If
-                        pgCopy.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                        pgCopy.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                     End If
                 Case "Fax"
                     pgCopy.SendConfiguration.AddressInfo.FaxMode = pg.SendConfiguration.AddressInfo.FaxMode
-                    pgCopy.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                    pgCopy.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                 Case "Ftp"
                     pgCopy.SendConfiguration.AddressInfo.FtpServerMode = pg.SendConfiguration.AddressInfo.FtpServerMode
                 Case "WebDav"
@@ -86,7 +86,7 @@ Partial Public Class CMessageUtility
                         pgCopy.FaxConfiguration.NetworkFaxMode = pg.FaxConfiguration.NetworkFaxMode.Copy()
                     End If
                     If Not pg.FaxConfiguration Is Nothing AndAlso Not pg.FaxConfiguration.FaxCommonMode Is Nothing Then
-                        pgCopy.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                        pgCopy.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                     End If
                 Case "Abbr"
                     pgCopy.SendConfiguration.AddressInfo.AbbrNo = pg.SendConfiguration.AddressInfo.AbbrNo

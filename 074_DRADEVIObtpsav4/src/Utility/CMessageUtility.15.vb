@@ -224,11 +224,11 @@ Namespace Utility
                 If isNeedSecound Then
                     ' The result is a bare <Scan> wrapped around the inner XML of the first Scan
                     ' element, so attributes and namespace declarations on the serialized root are
-                    ' not carried over. The Replace that follows is a plain text replace over the
-                    ' whole fragment, so for example SubjectSettingList becomes SubjectInfoList.
+                    ' not carried over. The Replace that follows renames tags only, so for example
+                    ' SubjectSettingList becomes SubjectInfoList while text values stay as they are.
                     ret = "<Scan>" + scanXml.SelectSingleNode("//Scan").InnerXml + "</Scan>"
                     '内部のconfigurationタグもSetting->Infoする
-                    ret = ret.Replace("Setting", "Info")
+                    ret = System.Text.RegularExpressions.Regex.Replace(ret, "<[^>]*>", Function(m) m.Value.Replace("Setting", "Info"))
 
                 Else
                     ret = ""

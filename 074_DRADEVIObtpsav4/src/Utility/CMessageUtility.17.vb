@@ -599,14 +599,13 @@ Namespace Utility
 
             Try
 
-                ' This clears the box number on target itself, not on a copy. The change remains
-                ' on the caller's object after the method returns.
-                If target.MailReceive.MailReceivePrint.CompulsionBox.IsEnable = False Then
-                    target.MailReceive.MailReceivePrint.CompulsionBox.BoxDesignationNumber = Nothing
+                Dim tmpTargetCopy As Device.AdminSetting.CDeviceNetworkSetting = target.Copy
+                If tmpTargetCopy.MailReceive.MailReceivePrint.CompulsionBox.IsEnable = False Then
+                    tmpTargetCopy.MailReceive.MailReceivePrint.CompulsionBox.BoxDesignationNumber = Nothing
                 End If
 
                 Dim xml As String = CXmlSerializeUtility.GetSerializedXml( _
-                    target.MailReceive, _
+                    tmpTargetCopy.MailReceive, _
                      GetType(Device.AdminSetting.Network.CMailReceive), _
                      MessageNamespace)
 

@@ -102,11 +102,11 @@ Namespace Utility
                                          ByVal IsPkiMode As Boolean) As String
 
             Try
-                ' This clears CN on the caller's target itself, not on a copy.
-                target.Smime.VerificationStrength.CN = Nothing
+                Dim tmpTargetCopy As CDeviceNetworkSetting = target.Copy
+                tmpTargetCopy.Smime.VerificationStrength.CN = Nothing
 
                 Dim xml As String
-                xml = CXmlSerializeUtility.GetSerializedXml(target.Smime, GetType(Network.CSmimeSetting), MessageNamespace)
+                xml = CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.Smime, GetType(Network.CSmimeSetting), MessageNamespace)
                 Return xml
             Catch ex As Exception
                 Return Nothing
@@ -336,11 +336,13 @@ Namespace Utility
 
                         For i As Integer = cb_Ipsec2.Count - 1 To 0 Step -1
                             CloneSetting.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(cb_Ipsec2.Values(i))
+                            targetOld.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(cb_Ipsec2.Values(i))
                         Next
                         cb_Ipsec2.Clear()
 
                         For i As Integer = cb_Ipsec3.Count - 1 To 0 Step -1
                             CloneSetting.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(cb_Ipsec3.Values(i))
+                            targetOld.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(cb_Ipsec3.Values(i))
                         Next
                         cb_Ipsec3.Clear()
 

@@ -82,16 +82,10 @@ Namespace Utility
                         For Each TsiInfoNode In TsiInfoNodes  'TsiInfoNodeはTsiの配列
                             TsiSetting = New DataObjectV55.Device.AdminSetting.Permanent.Parameter.CTsiSetting()
 
-                            ' A path starting with "//" is evaluated from the document root, not
-                            ' from TsiInfoNode. Item(index) therefore picks the index-th
-                            ' Tsi/Destination in document order, and index must advance in step
-                            ' with the loop.
-                            TsiSetting.Destination = TsiInfoNode.SelectNodes("//Tsi/Destination/text()", nsmgr).Item(index).Value
-                            TsiSetting.Index = TsiInfoNode.SelectNodes("//Tsi/Index/text()", nsmgr).Item(index).Value
+                            TsiSetting.Destination = TsiInfoNode.SelectSingleNode("Destination", nsmgr).InnerText
+                            TsiSetting.Index = TsiInfoNode.SelectSingleNode("Index", nsmgr).InnerText
 
-                            ' TsiInfo is optional. Item past the end of the list returns Nothing
-                            ' instead of throwing.
-                            txtNode = TsiInfoNode.SelectNodes("//Tsi/TsiInfo/text()", nsmgr).Item(index)
+                            txtNode = TsiInfoNode.SelectSingleNode("TsiInfo/text()", nsmgr)
                             If Not (txtNode Is Nothing) Then
                                 TsiSetting.TsiInfo = txtNode.Value
                             End If
@@ -122,12 +116,10 @@ Namespace Utility
                     For Each Node In NodeList  'NodeはTsiの配列
                         TsiSetting = New DataObjectV55.Device.AdminSetting.Permanent.Parameter.CTsiSetting
 
-                        ' Same document-wide lookup as above, indexed by i instead of index. i
-                        ' counts only the TsiConfiguration/TsiList entries.
-                        TsiSetting.Destination = Node.SelectNodes("//Tsi/Destination/text()", nsmgr).Item(i).Value
-                        TsiSetting.Index = Node.SelectNodes("//Tsi/Index/text()", nsmgr).Item(i).Value
+                        TsiSetting.Destination = Node.SelectSingleNode("Destination", nsmgr).InnerText
+                        TsiSetting.Index = Node.SelectSingleNode("Index", nsmgr).InnerText
 
-                        txtNode = Node.SelectNodes("//Tsi/TsiInfo/text()", nsmgr).Item(i)
+                        txtNode = Node.SelectSingleNode("TsiInfo/text()", nsmgr)
                         If Not (txtNode Is Nothing) Then
                             TsiSetting.TsiInfo = txtNode.Value
                         End If
@@ -209,9 +201,7 @@ Namespace Utility
                 FileListStamp.RegistFileStampList.Clear()
 
                 For Each FileListStampInfoNode In FileListStampInfoNodes  'Stampの配列
-                    ' "//Stamp" searches the whole document, so Item(i) is the i-th Stamp element
-                    ' anywhere in the message. It is not necessarily a child of this node.
-                    txtNode = FileListStampInfoNode.SelectNodes("//Stamp").Item(i)
+                    txtNode = FileListStampInfoNode
                     ItemSetting = New DataObjectV55.Device.AdminSetting.Permanent.Parameter.CRegistFileStamp
                     serializer = New XmlSerializer(GetType(DataObjectV55.Device.AdminSetting.Permanent.Parameter.CRegistFileStamp))
                     retSerialize = serializer.Deserialize(New System.IO.StringReader(txtNode.OuterXml))

@@ -47,6 +47,7 @@ Public Class CRegUtil
         ' A missing value also yields "", because Convert.ToString turns Nothing into an empty
         ' string.
         Dim objReg = Convert.ToString(reg.GetValue(DEBUG_KEY_NAME))
+        reg.Close()
         Return objReg
     End Function
     ''' <summary>
@@ -61,6 +62,7 @@ Public Class CRegUtil
             Return ""
         End If
         Dim objReg = Convert.ToString(reg.GetValue(RETRY_KEY_NAME))
+        reg.Close()
         Return objReg
 
     End Function
@@ -76,6 +78,7 @@ Public Class CRegUtil
             Return ""
         End If
         Dim objReg = Convert.ToString(reg.GetValue(DELAY_KEY_NAME))
+        reg.Close()
         Return objReg
 
     End Function
@@ -91,6 +94,7 @@ Public Class CRegUtil
             Return ""
         End If
         Dim objReg = Convert.ToString(reg.GetValue(FILE_WRITE_KEY_NAME))
+        reg.Close()
         Return objReg
 
     End Function
