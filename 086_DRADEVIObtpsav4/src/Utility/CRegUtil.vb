@@ -31,6 +31,7 @@ Namespace Utility
                 Return ""
             End If
             Dim obj As Object = oSubKey.GetValue(DEBUG_KEY_NAME)
+            oSubKey.Close()
             ' Convert.ToString turns a missing value (Nothing) into "", so a missing key and a
             ' missing value look the same to callers. A DWORD of 3 comes back as "3".
             Dim ret As String = System.Convert.ToString(obj)
@@ -48,6 +49,7 @@ Namespace Utility
                 Return ""
             End If
             Dim obj As Object = oSubKey.GetValue(RETRY_KEY_NAME)
+            oSubKey.Close()
             ' The result is text; callers must parse it and handle "".
             Dim ret As String = System.Convert.ToString(obj)
             Return ret
@@ -64,6 +66,7 @@ Namespace Utility
                 Return ""
             End If
             Dim obj As Object = oSubKey.GetValue(DELAY_KEY_NAME)
+            oSubKey.Close()
             Dim ret As String = System.Convert.ToString(obj)
             Return ret
         End Function
@@ -79,6 +82,7 @@ Namespace Utility
                 Return ""
             End If
             Dim obj As Object = oSubKey.GetValue(FILE_WRITE_KEY_NAME)
+            oSubKey.Close()
             ' As with the other readers, absence of the key or the value both yield "".
             Dim ret As String = System.Convert.ToString(obj)
             Return ret
