@@ -26,6 +26,7 @@ Namespace Utility
                 Return ""
             End If
             Dim ret As String = Convert.ToString(regKey.GetValue(DEBUG_KEY_NAME))
+            regKey.Close()
 
             Return ret
         End Function
@@ -36,6 +37,7 @@ Namespace Utility
                 Return ""
             End If
             Dim ret As String = Convert.ToString(regKey.GetValue(RETRY_KEY_NAME))
+            regKey.Close()
 
             Return ret
         End Function
@@ -46,6 +48,7 @@ Namespace Utility
                 Return ""
             End If
             Dim ret As String = Convert.ToString(regKey.GetValue(DELAY_KEY_NAME))
+            regKey.Close()
 
             Return ret
         End Function
@@ -56,6 +59,7 @@ Namespace Utility
                 Return ""
             End If
             Dim ret As String = Convert.ToString(regKey.GetValue(FILE_WRITE_KEY_NAME))
+            regKey.Close()
 
             Return ret
         End Function
