@@ -70,7 +70,7 @@ Namespace Utility
                             If sendabbr.FaxConfiguration.IfaxMode.Capability IsNot Nothing Then
                                 sendabbr.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                             End If
-                            sendabbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                            sendabbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         End If
 
 
@@ -79,7 +79,7 @@ Namespace Utility
                         ' There are no null checks here, unlike the Ifax and SipFax cases. A
                         ' missing FaxConfiguration, FaxCommonMode or CommLine ends in the Catch
                         ' below and an empty result.
-                        sendabbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                        sendabbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         ' 通信回線設定=自動のとき、通信回線名=nullにする
                         If sendabbr.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo Then
                             sendabbr.FaxConfiguration.FaxCommonMode.CommLine.CommLine = Nothing
@@ -114,7 +114,7 @@ Namespace Utility
                             sendabbr.FaxConfiguration.NetworkFaxMode = abbr.FaxConfiguration.NetworkFaxMode.Copy
                         End If
                         If abbr.FaxConfiguration IsNot Nothing AndAlso abbr.FaxConfiguration.FaxCommonMode IsNot Nothing Then
-                            sendabbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                            sendabbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         End If
 
                 End Select

@@ -89,12 +89,12 @@ Partial Class CMessageUtility
 
                         ' FaxCommonMode is restored for Ifax only when pg has an IfaxMode.
                         ' Otherwise it stays Nothing.
-                        work.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                        work.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                     End If
 
                 Case "Fax"
                     work.SendConfiguration.AddressInfo.FaxMode = pg.SendConfiguration.AddressInfo.FaxMode
-                    work.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                    work.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                 Case "Ftp"
                     work.SendConfiguration.AddressInfo.FtpServerMode = pg.SendConfiguration.AddressInfo.FtpServerMode
 
@@ -125,7 +125,7 @@ Partial Class CMessageUtility
                         work.FaxConfiguration.NetworkFaxMode = pg.FaxConfiguration.NetworkFaxMode.Copy()
                     End If
                     If (pg.FaxConfiguration IsNot Nothing) AndAlso (pg.FaxConfiguration.FaxCommonMode IsNot Nothing) Then
-                        work.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                        work.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                     End If
                 Case "Abbr"
                     work.SendConfiguration.AddressInfo.AbbrNo = pg.SendConfiguration.AddressInfo.AbbrNo

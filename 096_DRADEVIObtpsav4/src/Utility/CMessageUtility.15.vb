@@ -152,10 +152,8 @@ Partial Public Class CMessageUtility
                 ' The root is rebuilt as a bare <Scan> around the inner XML. Attributes that the
                 ' serializer put on the original root element are not carried over.
                 TmpMessage = "<Scan>" & xmlDoc.SelectSingleNode("//Scan").InnerXml & "</Scan>"
-                ' This is a plain text replace over the whole fragment, so it renames element
-                ' names (ContentSettingList becomes ContentInfoList) and also changes any text
-                ' value that contains the word "Setting".
-                TmpMessage = TmpMessage.Replace("Setting", "Info")
+                ' "Setting" becomes "Info" inside the tags only; text values stay as they are.
+                TmpMessage = System.Text.RegularExpressions.Regex.Replace(TmpMessage, "<[^>]*>", Function(m) m.Value.Replace("Setting", "Info"))
                 Return TmpMessage
             End If
             ' An empty string means that neither ScanDefault nor any of the four lists differed

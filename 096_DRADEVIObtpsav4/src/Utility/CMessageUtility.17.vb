@@ -460,8 +460,6 @@ Namespace Utility
         ''' <returns>シリアライズされた値(XML)</returns>
         ''' <remarks></remarks>
         Public Shared Function GetDeviceNetworkSetting_MailReceive(ByVal target As DataObjectV521.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
-            ' Unlike the Http, MailSend and RawPort methods, this one works on target directly,
-            ' with no Copy first.
             Dim nsMgr As XmlNamespaceManager
             Dim selectedNodes As XmlNodeList
 #Region "#GetDeviceNetworkSetting_MailReceive"
@@ -475,15 +473,14 @@ Namespace Utility
             Try
                 ' 2019.01.29 Modify No.1744------------------------------------------------------------------------------------------------------Start
                 ' 印刷データ表記指定。個別印刷がOFFの場合は値をClear
-                If target.MailReceive.MailReceivePrint.CompulsionBox.IsEnable = False Then
-                    ' This writes to target itself. Whenever CompulsionBox is disabled, the caller
-                    ' sees BoxDesignationNumber as Nothing after the call.
-                    target.MailReceive.MailReceivePrint.CompulsionBox.BoxDesignationNumber = Nothing
+                Dim tmpTargetCopy As DataObjectV521.Device.AdminSetting.CDeviceNetworkSetting = target.Copy
+                If tmpTargetCopy.MailReceive.MailReceivePrint.CompulsionBox.IsEnable = False Then
+                    tmpTargetCopy.MailReceive.MailReceivePrint.CompulsionBox.BoxDesignationNumber = Nothing
                 End If
                 ' 2019.01.29 Modify No.1744--------------------------------------------------------------------------------------------------------End
 
                 ' シリアライズ処理
-                serializedXml = CXmlSerializeUtility.GetSerializedXml(target.MailReceive, GetType(DataObjectV521.Device.AdminSetting.Network.CMailReceive), MessageNamespace)
+                serializedXml = CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.MailReceive, GetType(DataObjectV521.Device.AdminSetting.Network.CMailReceive), MessageNamespace)
 
                 ' ArraySize要素追加
                 xmlDocument.LoadXml(serializedXml)
@@ -891,16 +888,16 @@ Namespace Utility
         ''' <returns>シリアライズされた値(XML)</returns>
         ''' <remarks></remarks>
         Public Shared Function GetDeviceNetworkSetting_Smime(ByVal target As DataObjectV521.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String, ByVal IsPkiMode As Boolean) As String
-            ' CN is cleared on target itself, not on a copy, so the caller's object loses it too.
             ' If Smime or VerificationStrength is Nothing, the assignment throws and the method
             ' returns Nothing.
             Try
                 ' OracleにCNを保存するカラムが無い為、シリアライズでCNを除外するために
                 ' DTOにNothingを代入
-                target.Smime.VerificationStrength.CN = Nothing
+                Dim tmpTargetCopy As DataObjectV521.Device.AdminSetting.CDeviceNetworkSetting = target.Copy
+                tmpTargetCopy.Smime.VerificationStrength.CN = Nothing
 
                 ' シリアライズ処理
-                Return CXmlSerializeUtility.GetSerializedXml(target.Smime, GetType(DataObjectV521.Device.AdminSetting.Network.CSmimeSetting), MessageNamespace)
+                Return CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.Smime, GetType(DataObjectV521.Device.AdminSetting.Network.CSmimeSetting), MessageNamespace)
             Catch ex As Exception
                 'エラー処理
                 Return Nothing

@@ -269,12 +269,14 @@ Namespace Utility
             For m As Integer = ArrDel_Ipsec_Protect_CorrespondencePartAddressNo.Count - 1 To 0 Step -1
               'パスで使用していたCorrespondencePartAddress行を削除
               New_Target.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(ArrDel_Ipsec_Protect_CorrespondencePartAddressNo.Values(m))
+              targetOld.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(ArrDel_Ipsec_Protect_CorrespondencePartAddressNo.Values(m))
             Next
             ArrDel_Ipsec_Protect_CorrespondencePartAddressNo.Clear()
 
             For n As Integer = ArrDel_Ipsec_Protect_ProtocolAssignNo.Count - 1 To 0 Step -1
               'パスで使用していたProtocolAssign行を削除
               New_Target.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(ArrDel_Ipsec_Protect_ProtocolAssignNo.Values(n))
+              targetOld.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(ArrDel_Ipsec_Protect_ProtocolAssignNo.Values(n))
             Next
 
             ArrDel_Ipsec_Protect_ProtocolAssignNo.Clear()

@@ -514,12 +514,10 @@ Namespace Utility
                         Tsi.TsiConfiguration2.TsiList = New CTsiCollection
                         For Each xn As XmlNode In tsiref
                             Dim TsiData As New CTsiSetting
-                            ' The path starts with "//", so it searches the whole document rather
-                            ' than xn alone; j picks the j-th Tsi by position across every match.
-                            TsiData.Destination = xn.SelectNodes("//Tsi/Destination/text()", mgr).Item(j).Value
-                            TsiData.Index = xn.SelectNodes("//Tsi/Index/text()", mgr).Item(j).Value
+                            TsiData.Destination = xn.SelectSingleNode("Destination", mgr).InnerText
+                            TsiData.Index = xn.SelectSingleNode("Index", mgr).InnerText
 
-                            tsiTargetNode = xn.SelectNodes("//Tsi/TsiInfo/text()", mgr).Item(j)
+                            tsiTargetNode = xn.SelectSingleNode("TsiInfo/text()", mgr)
                             If tsiTargetNode IsNot Nothing Then
                                 TsiData.TsiInfo = tsiTargetNode.Value
                             End If
@@ -544,12 +542,10 @@ Namespace Utility
                     Tsi.TsiList = New CTsiCollection
                     For Each xn As XmlNode In tsiList
                         Dim TsiData As New CTsiSetting
-                        ' As in the second list, "//" searches the whole document and i selects
-                        ' the entry by its position among all matches.
-                        TsiData.Destination = xn.SelectNodes("//Tsi/Destination/text()", mgr).Item(i).Value
-                        TsiData.Index = xn.SelectNodes("//Tsi/Index/text()", mgr).Item(i).Value
+                        TsiData.Destination = xn.SelectSingleNode("Destination", mgr).InnerText
+                        TsiData.Index = xn.SelectSingleNode("Index", mgr).InnerText
 
-                        tsiTargetNode = xn.SelectNodes("//Tsi/TsiInfo/text()", mgr).Item(i)
+                        tsiTargetNode = xn.SelectSingleNode("TsiInfo/text()", mgr)
                         If tsiTargetNode IsNot Nothing Then
                             TsiData.TsiInfo = tsiTargetNode.Value
                         End If

@@ -57,7 +57,7 @@ Namespace Utility
                     '********************************************************************************************
                     '  Stampエレメント
                     '********************************************************************************************
-                    node = child.SelectNodes("//Stamp").Item(cnt)
+                    node = child
                     Stamp = New DRADEVIO.bt.psa.v4.DataObjectV521.Device.AdminSetting.Permanent.Parameter.CRegistFileStamp
                     Dim _sz1 As New XmlSerializer(GetType(DRADEVIO.bt.psa.v4.DataObjectV521.Device.AdminSetting.Permanent.Parameter.CRegistFileStamp))
                     obj = _sz1.Deserialize(New StringReader(node.OuterXml))

@@ -30,6 +30,7 @@ Namespace Utility
                 ' empty string. A value of another registry type, such as a DWORD, comes back in
                 ' its text form.
                 Dim ReturnVaue As String = Convert.ToString(regkey.GetValue(DEBUG_KEY_NAME))
+                regkey.Close()
                 Return ReturnVaue
             End If
 
@@ -48,6 +49,7 @@ Namespace Utility
                 Return ""
             Else
                 Dim ReturnVaue As String = Convert.ToString(regkey.GetValue(RETRY_KEY_NAME))
+                regkey.Close()
                 Return ReturnVaue
             End If
 
@@ -67,6 +69,7 @@ Namespace Utility
                 Return ""
             Else
                 Dim ReturnVaue As String = Convert.ToString(regkey.GetValue(DELAY_KEY_NAME))
+                regkey.Close()
                 Return ReturnVaue
             End If
 
@@ -86,6 +89,7 @@ Namespace Utility
                 Return ""
             Else
                 Dim ReturnVaue As String = Convert.ToString(regkey.GetValue(FILE_WRITE_KEY_NAME))
+                regkey.Close()
                 Return ReturnVaue
             End If
         End Function
