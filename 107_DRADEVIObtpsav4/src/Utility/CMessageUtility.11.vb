@@ -76,11 +76,11 @@ Partial Public Class CMessageUtility
                             ' Capability.
                             cpg.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                         End If
-                        cpg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                        cpg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                     End If
                 Case "Fax"
                     cpg.SendConfiguration.AddressInfo.FaxMode = pg.SendConfiguration.AddressInfo.FaxMode
-                    cpg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                    cpg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                 Case "Ftp"
                     cpg.SendConfiguration.AddressInfo.FtpServerMode = pg.SendConfiguration.AddressInfo.FtpServerMode
                 Case "WebDav"
@@ -99,7 +99,7 @@ Partial Public Class CMessageUtility
                         cpg.FaxConfiguration.NetworkFaxMode = pg.FaxConfiguration.NetworkFaxMode.Copy()
                     End If
                     If pg.FaxConfiguration IsNot Nothing AndAlso pg.FaxConfiguration.FaxCommonMode IsNot Nothing Then
-                        cpg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                        cpg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                     End If
                 Case "Abbr"
                     cpg.SendConfiguration.AddressInfo.AbbrNo = pg.SendConfiguration.AddressInfo.AbbrNo

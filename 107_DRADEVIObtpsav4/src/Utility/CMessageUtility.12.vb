@@ -425,11 +425,11 @@ Namespace Utility
 
                 If hasValue Then
                     ' The bare <Scan> wrapper keeps only the content of the serialized root and
-                    ' drops its attributes. Replace then renames every "Setting" substring to
-                    ' "Info", for example ContentSettingList becomes ContentInfoList. The renaming
+                    ' drops its attributes. Replace then renames "Setting" to "Info" inside the tags,
+                    ' for example ContentSettingList becomes ContentInfoList. The renaming
                     ' has to come after the XPath lookups above.
                     returnXmlString = "<Scan>" & resultXml.SelectSingleNode("//Scan").InnerXml & "</Scan>"
-                    returnXmlString = returnXmlString.Replace("Setting", "Info")
+                    returnXmlString = System.Text.RegularExpressions.Regex.Replace(returnXmlString, "<[^>]*>", Function(m) m.Value.Replace("Setting", "Info"))
                 Else
                     returnXmlString = ""
                 End If

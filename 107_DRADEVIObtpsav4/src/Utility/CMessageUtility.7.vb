@@ -242,11 +242,11 @@ Namespace Utility
                         tsiSetting = New CTsiSetting
 
                         'Set Destination
-                        tsiSetting.Destination = xNode.SelectNodes("//Tsi/Destination/text()", xmlNmspmngr).Item(i).Value
+                        tsiSetting.Destination = xNode.SelectSingleNode("Destination", xmlNmspmngr).InnerText
                         'SetIndex
-                        tsiSetting.Index = xNode.SelectNodes("//Tsi/Index/text()", xmlNmspmngr).Item(i).Value
+                        tsiSetting.Index = xNode.SelectSingleNode("Index", xmlNmspmngr).InnerText
 
-                        xmlNode = xNode.SelectNodes("//Tsi/TsiInfo/text()", xmlNmspmngr).Item(i)
+                        xmlNode = xNode.SelectSingleNode("TsiInfo/text()", xmlNmspmngr)
                         If (xmlNode IsNot Nothing) Then
                             tsiSetting.TsiInfo = xmlNode.Value
                         End If
@@ -338,10 +338,7 @@ Namespace Utility
                 ' exist.
                 FileListStamp.RegistFileStampList.Clear()
                 For Each xNode As XmlNode In xmlNodes
-                    ' //Stamp is searched from the document root, so indexNo picks the indexNo-th
-                    ' Stamp in the whole message. That is xNode only while every Stamp element
-                    ' lies under StampList and indexNo advances once per pass.
-                    xmlNode = xNode.SelectNodes("//Stamp").Item(indexNo)
+                    xmlNode = xNode
 
                     regStampList = New CRegistFileStamp
                     '--- Set RegistFileStamp

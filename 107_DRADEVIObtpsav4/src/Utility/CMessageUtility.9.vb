@@ -529,7 +529,7 @@ Partial Public Class CMessageUtility
                                 ' also included in the communication history.
                                 outAbbr.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                             End If
-                            outAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                            outAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
 
                         End If
                     End If
@@ -539,7 +539,7 @@ Partial Public Class CMessageUtility
                     ' Unlike the Ifax and SipFax branches, there is no null check here. A missing
                     ' FaxConfiguration, FaxCommonMode or CommLine throws, and the method returns
                     ' "".
-                    outAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                    outAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                     ' When the line is chosen automatically, the explicit CommLine value is
                     ' dropped so that only the automatic choice is sent.
                     If outAbbr.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo Then
@@ -585,7 +585,7 @@ Partial Public Class CMessageUtility
                     If Not abbr.FaxConfiguration Is Nothing Then
                         If Not abbr.FaxConfiguration.FaxCommonMode Is Nothing Then
                             ''4.1.12.1	モード共通の設定	宛先を構成するｴﾚﾒﾝﾄの定義
-                            outAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                            outAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         End If
                     End If
             End Select
