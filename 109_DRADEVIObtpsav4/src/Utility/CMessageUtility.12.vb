@@ -94,14 +94,13 @@ Namespace Utility
                             If Not abbrCopy.FaxConfiguration.IfaxMode.Capability Is Nothing Then
                                 abbrCopy.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                             End If
-                            abbrCopy.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                            abbrCopy.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         End If
                     Case "Fax"
                         abbrCopy.SendConfiguration.AddressInfo.FaxMode = abbr.SendConfiguration.AddressInfo.FaxMode
                         ' This branch has no Nothing checks. FaxConfiguration, FaxCommonMode and
-                        ' CommLine must be set, or the catch returns "". The object assigned here
-                        ' is the one abbr holds, so the next change is seen through abbr as well.
-                        abbrCopy.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                        ' CommLine must be set, or the catch returns "".
+                        abbrCopy.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         ' With automatic line selection the explicit CommLine value is dropped and
                         ' not sent.
                         If abbrCopy.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo Then
@@ -139,9 +138,7 @@ Namespace Utility
                             abbrCopy.FaxConfiguration.NetworkFaxMode = abbr.FaxConfiguration.NetworkFaxMode.Copy
                         End If
                         If Not abbr.FaxConfiguration Is Nothing AndAlso Not abbr.FaxConfiguration.FaxCommonMode Is Nothing Then
-                            ' Unlike the SipFax branch, this assigns abbr's FaxCommonMode itself
-                            ' rather than a Copy.
-                            abbrCopy.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                            abbrCopy.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         End If
 
                 End Select

@@ -82,7 +82,7 @@ Namespace Utility
                             If Not pg2.FaxConfiguration.IfaxMode.Capability Is Nothing Then
                                 pg2.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                             End If
-                            pg2.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                            pg2.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                         End If
 
                     Case "Fax"
@@ -90,7 +90,7 @@ Namespace Utility
                         pg2.SendConfiguration.AddressInfo.FaxMode = pg.SendConfiguration.AddressInfo.FaxMode
                         ' pg.FaxConfiguration is read here without a Nothing check. If it is
                         ' Nothing, the exception ends the method with empty text.
-                        pg2.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                        pg2.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                     Case "Ftp"
                         ' FTP宛先以外を削除
                         pg2.SendConfiguration.AddressInfo.FtpServerMode = pg.SendConfiguration.AddressInfo.FtpServerMode
@@ -115,7 +115,7 @@ Namespace Utility
                             pg2.FaxConfiguration.NetworkFaxMode = pg.FaxConfiguration.NetworkFaxMode.Copy()
                         End If
                         If Not pg.FaxConfiguration Is Nothing AndAlso Not pg.FaxConfiguration.FaxCommonMode Is Nothing Then
-                            pg2.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                            pg2.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                         End If
 
                     Case "Abbr"

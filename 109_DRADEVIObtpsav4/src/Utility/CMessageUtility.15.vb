@@ -159,11 +159,8 @@ Namespace Utility
                             xmlDoc.SelectSingleNode("//Scan").InnerXml & _
                             "</Scan>"
 
-                    ' Replaces every occurrence of "Setting" in the whole string, in element names
-                    ' and in text values alike. For example, ContentSettingList becomes
-                    ' ContentInfoList, but a prefix or subject value containing the word "Setting"
-                    ' is changed as well.
-                    returnMessage = returnMessage.Replace("Setting", "Info")
+                    ' "Setting" becomes "Info" inside the tags only; text values stay as they are.
+                    returnMessage = System.Text.RegularExpressions.Regex.Replace(returnMessage, "<[^>]*>", Function(m) m.Value.Replace("Setting", "Info"))
                 Else
                     returnMessage = ""
 

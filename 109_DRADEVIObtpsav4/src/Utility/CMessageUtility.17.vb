@@ -515,13 +515,12 @@ Namespace Utility
 
             Try
 
-                ' This writes to the caller's target, not a copy. BoxDesignationNumber stays
-                ' Nothing on that object after return whenever the compulsion box is disabled.
-                If Not target.MailReceive.MailReceivePrint.CompulsionBox.IsEnable Then
-                    target.MailReceive.MailReceivePrint.CompulsionBox.BoxDesignationNumber = Nothing
+                Dim tmpTargetCopy As DRADEVIO.bt.psa.v4.DataObjectV54.Device.AdminSetting.CDeviceNetworkSetting = target.Copy
+                If Not tmpTargetCopy.MailReceive.MailReceivePrint.CompulsionBox.IsEnable Then
+                    tmpTargetCopy.MailReceive.MailReceivePrint.CompulsionBox.BoxDesignationNumber = Nothing
                 End If
                 'Msg???????
-                Dim deviceNetworkSettingXmlMailReceive As String = Utility.CXmlSerializeUtility.GetSerializedXml(target.MailReceive, GetType(DRADEVIO.bt.psa.v4.DataObjectV54.Device.AdminSetting.Network.CMailReceive), MessageNamespace)
+                Dim deviceNetworkSettingXmlMailReceive As String = Utility.CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.MailReceive, GetType(DRADEVIO.bt.psa.v4.DataObjectV54.Device.AdminSetting.Network.CMailReceive), MessageNamespace)
 
                 'XmlDocument?????XML??????
                 doc.LoadXml(deviceNetworkSettingXmlMailReceive)
@@ -876,11 +875,10 @@ Namespace Utility
         ''' <returns>XML?????????????Nothing</returns>
         Public Shared Function GetDeviceNetworkSetting_Smime(ByVal target As DRADEVIO.bt.psa.v4.DataObjectV54.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String, ByVal IsPkiMode As Boolean) As String
             Try
-                ' CN is cleared on the caller's target, not a copy, so it stays Nothing there
-                ' after the call.
-                target.Smime.VerificationStrength.CN = Nothing
+                Dim tmpTargetCopy As DRADEVIO.bt.psa.v4.DataObjectV54.Device.AdminSetting.CDeviceNetworkSetting = target.Copy
+                tmpTargetCopy.Smime.VerificationStrength.CN = Nothing
 
-                Dim deviceNetworkSettingXmlSmim As String = Utility.CXmlSerializeUtility.GetSerializedXml(target.Smime, GetType(DRADEVIO.bt.psa.v4.DataObjectV54.Device.AdminSetting.Network.CSmimeSetting), MessageNamespace)
+                Dim deviceNetworkSettingXmlSmim As String = Utility.CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.Smime, GetType(DRADEVIO.bt.psa.v4.DataObjectV54.Device.AdminSetting.Network.CSmimeSetting), MessageNamespace)
 
                 Return deviceNetworkSettingXmlSmim
             Catch ex As Exception

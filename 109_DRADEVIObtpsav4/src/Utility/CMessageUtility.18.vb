@@ -254,10 +254,12 @@ Namespace Utility
                         SaRemove.Clear()
                         For i = CorrespondenceRemove.Count - 1 To 0 Step -1
                             deviceNetworkSetting.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(CorrespondenceRemove.Values(i))
+                            targetOld.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(CorrespondenceRemove.Values(i))
                         Next
                         CorrespondenceRemove.Clear()
                         For i = ProtcolRemove.Count - 1 To 0 Step -1
                             deviceNetworkSetting.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(ProtcolRemove.Values(i))
+                            targetOld.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(ProtcolRemove.Values(i))
                         Next
                         ProtcolRemove.Clear()
                     Else

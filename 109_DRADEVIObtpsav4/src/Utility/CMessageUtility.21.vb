@@ -390,6 +390,7 @@ Namespace Utility
             Dim reg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(PATH_REG_KEY, False)
             If (reg Is Nothing) Then Return ""
             Dim sDebug As String = Convert.ToString(reg.GetValue(DEBUG_KEY_NAME))
+            reg.Close()
             Return sDebug
         End Function
 
@@ -397,6 +398,7 @@ Namespace Utility
             Dim reg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(PATH_REG_KEY, False)
             If (reg Is Nothing) Then Return ""
             Dim sDebug As String = Convert.ToString(reg.GetValue(RETRY_KEY_NAME))
+            reg.Close()
             Return sDebug
         End Function
 
@@ -404,6 +406,7 @@ Namespace Utility
             Dim reg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(PATH_REG_KEY, False)
             If (reg Is Nothing) Then Return ""
             Dim sDebug As String = Convert.ToString(reg.GetValue(DELAY_KEY_NAME))
+            reg.Close()
             Return sDebug
         End Function
 
@@ -411,6 +414,7 @@ Namespace Utility
             Dim reg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(PATH_REG_KEY, False)
             If (reg Is Nothing) Then Return ""
             Dim sFile As String = Convert.ToString(reg.GetValue(FILE_WRITE_KEY_NAME))
+            reg.Close()
             Return sFile
         End Function
 

@@ -573,14 +573,11 @@ Partial Public Class CMessageUtility
                     Tsi.TsiConfiguration2.TsiList = New DataObjectV54.Device.AdminSetting.Permanent.Parameter.CTsiCollection
                     For Each xmlChildNode2 In xmlChildNodeCollection2
                         TsiSetting = New DataObjectV54.Device.AdminSetting.Permanent.Parameter.CTsiSetting
-                        ' A path starting with "//" searches the whole document, not only
-                        ' xmlChildNode2, so the counter j picks this entry by its position among
-                        ' every matching Tsi element in the document.
-                        TsiSetting.Destination = xmlChildNode2.SelectNodes("//Tsi/Destination/text()", xmlnsManager).Item(j).Value  '転送先種別
-                        TsiSetting.Index = xmlChildNode2.SelectNodes("//Tsi/Index/text()", xmlnsManager).Item(j).Value              'Index
+                        TsiSetting.Destination = xmlChildNode2.SelectSingleNode("Destination", xmlnsManager).InnerText  '転送先種別
+                        TsiSetting.Index = xmlChildNode2.SelectSingleNode("Index", xmlnsManager).InnerText              'Index
 
                         'Index以降
-                        xmlTsi2SubNode = xmlChildNode2.SelectNodes("//Tsi/TsiInfo/text()", xmlnsManager).Item(j)
+                        xmlTsi2SubNode = xmlChildNode2.SelectSingleNode("TsiInfo/text()", xmlnsManager)
                         If Not xmlTsi2SubNode Is Nothing Then
                             TsiSetting.TsiInfo = xmlTsi2SubNode.Value
                         End If
@@ -607,14 +604,11 @@ Partial Public Class CMessageUtility
                 Tsi.TsiList = New DataObjectV54.Device.AdminSetting.Permanent.Parameter.CTsiCollection
                 For Each xmlChildNode In xmlChildNodeCollection
                     TsiSetting = New DataObjectV54.Device.AdminSetting.Permanent.Parameter.CTsiSetting
-                    ' As above, the path searches the whole document and i picks the entry by
-                    ' position among all matches. An index past the last match makes Item return
-                    ' Nothing, so .Value throws and the method returns False.
-                    TsiSetting.Destination = xmlChildNode.SelectNodes("//Tsi/Destination/text()", xmlnsManager).Item(i).Value  '転送先種別
-                    TsiSetting.Index = xmlChildNode.SelectNodes("//Tsi/Index/text()", xmlnsManager).Item(i).Value              'Index
+                    TsiSetting.Destination = xmlChildNode.SelectSingleNode("Destination", xmlnsManager).InnerText  '転送先種別
+                    TsiSetting.Index = xmlChildNode.SelectSingleNode("Index", xmlnsManager).InnerText              'Index
 
                     'Index以降
-                    xmlTsi2SubNode = xmlChildNode.SelectNodes("//Tsi/TsiInfo/text()", xmlnsManager).Item(i)
+                    xmlTsi2SubNode = xmlChildNode.SelectSingleNode("TsiInfo/text()", xmlnsManager)
                     If Not xmlTsi2SubNode Is Nothing Then
                         TsiSetting.TsiInfo = xmlTsi2SubNode.Value
                     End If

@@ -92,11 +92,7 @@ Partial Public Class CMessageUtility
             FileListStamp.RegistFileStampList.Clear()
 
             For Each n As XmlNode In nodes
-                ' Because the path starts with "//", it is evaluated from the document root even
-                ' though it is called on n. Item(iCount) therefore picks the iCount-th Stamp in
-                ' the whole document. iCount must advance once per pass to stay in step with the
-                ' outer loop.
-                node = n.SelectNodes("//Stamp").Item(iCount)
+                node = n
                 Dim Registfilestamp As New Permanent.Parameter.CRegistFileStamp
                 Dim noticeSerializer As New XmlSerializer(GetType(Permanent.Parameter.CRegistFileStamp))
 
