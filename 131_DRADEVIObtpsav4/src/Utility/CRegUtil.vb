@@ -27,6 +27,7 @@ Public Class CRegUtil
         ' Convert.ToString turns a missing value into "" and a DWORD into its decimal text, so
         ' every setting reaches the caller as a string to parse.
         res = Convert.ToString(regKey.GetValue(DEBUG_KEY_NAME))
+        regKey.Close()
         Return res
     End Function
 
@@ -39,6 +40,7 @@ Public Class CRegUtil
             Return ""
         End If
         res = Convert.ToString(regKey.GetValue(RETRY_KEY_NAME))
+        regKey.Close()
         Return res
     End Function
 
@@ -51,6 +53,7 @@ Public Class CRegUtil
             Return ""
         End If
         res = Convert.ToString(regKey.GetValue(DELAY_KEY_NAME))
+        regKey.Close()
         Return res
     End Function
 
@@ -63,6 +66,7 @@ Public Class CRegUtil
             Return ""
         End If
         res = Convert.ToString(regKey.GetValue(FILE_WRITE_KEY_NAME))
+        regKey.Close()
         Return res
     End Function
 
