@@ -67,7 +67,7 @@ Namespace Utility
                                     copyObj.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                                 End If
 
-                                copyObj.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                                copyObj.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                             End If
                         End If
                     Case "Fax"
@@ -75,7 +75,7 @@ Namespace Utility
                         ' The Fax case reads abbr.FaxConfiguration and CommLine without a null
                         ' check. A missing one throws, and the Catch below turns that into an
                         ' empty string.
-                        copyObj.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                        copyObj.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         ' When the line is chosen automatically, the explicit line number is
                         ' dropped.
                         If copyObj.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo Then
@@ -113,7 +113,7 @@ Namespace Utility
                                 copyObj.FaxConfiguration.NetworkFaxMode = abbr.FaxConfiguration.NetworkFaxMode.Copy()
                             End If
                             If abbr.FaxConfiguration.FaxCommonMode IsNot Nothing Then
-                                copyObj.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                                copyObj.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                             End If
                         End If
                     Case "IPFaxT38"

@@ -79,11 +79,11 @@ Namespace Utility
                             If Not TempPG.FaxConfiguration.IfaxMode.Capability Is Nothing Then
                                 TempPG.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                             End If
-                            TempPG.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                            TempPG.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                         End If
                     Case "Fax"
                         TempPG.SendConfiguration.AddressInfo.FaxMode = pg.SendConfiguration.AddressInfo.FaxMode
-                        TempPG.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                        TempPG.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                     Case "Ftp"
                         TempPG.SendConfiguration.AddressInfo.FtpServerMode = pg.SendConfiguration.AddressInfo.FtpServerMode
                     Case "WebDav"
@@ -104,7 +104,7 @@ Namespace Utility
                             TempPG.FaxConfiguration.NetworkFaxMode = pg.FaxConfiguration.NetworkFaxMode.Copy
                         End If
                         If Not pg.FaxConfiguration Is Nothing AndAlso Not pg.FaxConfiguration.FaxCommonMode Is Nothing Then
-                            TempPG.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                            TempPG.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                         End If
                     Case "IPFaxT38"
                         TempPG.SendConfiguration.AddressInfo.IPFaxT38 = pg.SendConfiguration.AddressInfo.IPFaxT38.Copy

@@ -532,10 +532,8 @@ Partial Public Class CMessageUtility
             ' to other fields returns "".
             If bScanChanged Then
                 serializedSettings = "<Scan>" & xmlDoc.SelectSingleNode("//Scan").InnerXml & "</Scan>"
-                ' This replace runs over the whole string. Element names such as
-                ' ContentSettingList become ContentInfoList, and any text value containing
-                ' "Setting" changes the same way.
-                serializedSettings = serializedSettings.Replace("Setting", "Info")
+                ' "Setting" becomes "Info" inside the tags only; text values stay as they are.
+                serializedSettings = System.Text.RegularExpressions.Regex.Replace(serializedSettings, "<[^>]*>", Function(m) m.Value.Replace("Setting", "Info"))
             Else
                 serializedSettings = ""
             End If

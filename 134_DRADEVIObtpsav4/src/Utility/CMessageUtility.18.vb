@@ -61,7 +61,6 @@ Partial Public Class CMessageUtility
             ' SoftkeyList is written only for devices that are not Sparrow 1.2 SFP. Those devices
             ' get only SlideMenu, Tenkey, ZoomDisplay and SlideMenuTheme.
             SettingMessage.Append("<SoftkeyList>")
-            SettingMessage.Append(String.Format("<ArraySize>{0}</ArraySize>", 5))
 
 
             ' Double.Equals is an exact comparison, so only a PanelSize of exactly 10.1 selects
@@ -71,6 +70,7 @@ Partial Public Class CMessageUtility
             Else
                 StartI = 4
             End If
+            SettingMessage.Append(String.Format("<ArraySize>{0}</ArraySize>", StartI + 1))
 
 
             ' The bound is inclusive. A 10.1 panel writes SoftkeyList items 0 to 5, which is six

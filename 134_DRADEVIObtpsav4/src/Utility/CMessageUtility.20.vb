@@ -223,20 +223,19 @@ Partial Public Class CMessageUtility
         Dim oNode As XmlNode
 
         Try
-            ' This changes the caller's IPFiltering. The data for the mode not taken is set to
-            ' Nothing on target itself, so it is lost after this call.
-            If target.IPFiltering.IsIPAddressFilteringEnable Then
-                target.IPFiltering.PacketFiltering = Nothing
-                oRetXmlString = CXmlSerializeUtility.GetSerializedXml(target.IPFiltering, GetType(CIPFiltering), MessageNamespace)
+            Dim tmpTargetCopy As Device.AdminSetting.CDeviceNetworkSetting = target.Copy
+            If tmpTargetCopy.IPFiltering.IsIPAddressFilteringEnable Then
+                tmpTargetCopy.IPFiltering.PacketFiltering = Nothing
+                oRetXmlString = CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.IPFiltering, GetType(CIPFiltering), MessageNamespace)
             Else
-                target.IPFiltering.Admission = Nothing
-                target.IPFiltering.Rejection = Nothing
-                target.IPFiltering.IPv6Admission = Nothing
-                target.IPFiltering.IPv6Rejection = Nothing
+                tmpTargetCopy.IPFiltering.Admission = Nothing
+                tmpTargetCopy.IPFiltering.Rejection = Nothing
+                tmpTargetCopy.IPFiltering.IPv6Admission = Nothing
+                tmpTargetCopy.IPFiltering.IPv6Rejection = Nothing
 
                 ' GetPacketFilteringData wraps its output in <Filtering>, and the InnerXml step
                 ' below strips that wrapper.
-                oRetXmlString = GetPacketFilteringData(target.IPFiltering)
+                oRetXmlString = GetPacketFilteringData(tmpTargetCopy.IPFiltering)
             End If
 
             oDoc.LoadXml(oRetXmlString)
@@ -244,7 +243,7 @@ Partial Public Class CMessageUtility
             nsMgr.AddNamespace("m", MessageNamespace)
 
             Try
-                If target.IPFiltering.IsIPAddressFilteringEnable Then
+                If tmpTargetCopy.IPFiltering.IsIPAddressFilteringEnable Then
                     ' Each non-empty list gets an ArraySize as its first child, counting its
                     ' AddressRange entries. For example, three ranges give
                     ' <ArraySize>3</ArraySize>, and an empty list gets none. The paths have no

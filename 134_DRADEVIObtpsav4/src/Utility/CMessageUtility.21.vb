@@ -60,13 +60,13 @@ Namespace Utility
             Dim doc As New XmlDocument
             Try
                 ' CBool converts IsEnable, and a value it cannot convert throws, so the outer
-                ' Catch returns Nothing. No Copy is taken here, so the blanking is written through
-                ' target.
-                If CBool(target.MailReceive.MailReceivePrint.CompulsionBox.IsEnable) = False Then
-                    target.MailReceive.MailReceivePrint.CompulsionBox.BoxDesignationNumber = Nothing
+                ' Catch returns Nothing.
+                Dim tmpTargetCopy As DataObjectV74.Device.AdminSetting.CDeviceNetworkSetting = target.Copy
+                If CBool(tmpTargetCopy.MailReceive.MailReceivePrint.CompulsionBox.IsEnable) = False Then
+                    tmpTargetCopy.MailReceive.MailReceivePrint.CompulsionBox.BoxDesignationNumber = Nothing
                 End If
 
-                Dim Xml As String = CXmlSerializeUtility.GetSerializedXml(target.MailReceive, GetType(DataObjectV74.Device.AdminSetting.Network.CMailReceive), MessageNamespace)
+                Dim Xml As String = CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.MailReceive, GetType(DataObjectV74.Device.AdminSetting.Network.CMailReceive), MessageNamespace)
 
                 doc.LoadXml(Xml)
 
@@ -304,8 +304,9 @@ Namespace Utility
             Try
                 ' CN is cleared on every call before serializing, and this writes through target
                 ' without a copy.
-                target.Smime.VerificationStrength.CN = Nothing
-                Dim Xml As String = CXmlSerializeUtility.GetSerializedXml(target.Smime, GetType(DataObjectV74.Device.AdminSetting.Network.CSmimeSetting), MessageNamespace)
+                Dim tmpTargetCopy As DataObjectV74.Device.AdminSetting.CDeviceNetworkSetting = target.Copy
+                tmpTargetCopy.Smime.VerificationStrength.CN = Nothing
+                Dim Xml As String = CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.Smime, GetType(DataObjectV74.Device.AdminSetting.Network.CSmimeSetting), MessageNamespace)
 
                 Return Xml
             Catch ex As Exception

@@ -135,10 +135,12 @@ Namespace Utility
                         IpsecSaList.Clear()
                         For index3 As Integer = PfsList.Count - 1 To 0 Step -1
                             copyTarget.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(PfsList.Values(index3))
+                            targetOld.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(PfsList.Values(index3))
                         Next
                         PfsList.Clear()
                         For index3 As Integer = ProtocolAssignList.Count - 1 To 0 Step -1
                             copyTarget.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(ProtocolAssignList.Values(index3))
+                            targetOld.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(ProtocolAssignList.Values(index3))
                         Next
                         ProtocolAssignList.Clear()
 

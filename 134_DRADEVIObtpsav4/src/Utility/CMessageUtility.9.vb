@@ -380,13 +380,9 @@ Namespace Utility
                         Tsi.TsiConfiguration2.TsiList = New DataObjectV74.Device.AdminSetting.Permanent.Parameter.CTsiCollection
                         For Each xnTsi2 As XmlNode In xnTsiCfg2List
                             Dim TsiConfig2 As CTsiSetting = New CTsiSetting
-                            ' The path starts at the document root, so it lists the Destination of
-                            ' every Tsi in the whole message, and intCounter1 picks the n-th one.
-                            ' Item returns Nothing past the end, so .Value throws and the catch
-                            ' returns False.
-                            TsiConfig2.Destination = xnTsi2.SelectNodes("//Tsi/Destination/text()", nmspcMngr).Item(intCounter1).Value
-                            TsiConfig2.Index = xnTsi2.SelectNodes("//Tsi/Index/text()", nmspcMngr).Item(intCounter1).Value
-                            xn = xnTsi2.SelectNodes("//Tsi/TsiInfo/text()", nmspcMngr).Item(intCounter1)
+                            TsiConfig2.Destination = xnTsi2.SelectSingleNode("Destination", nmspcMngr).InnerText
+                            TsiConfig2.Index = xnTsi2.SelectSingleNode("Index", nmspcMngr).InnerText
+                            xn = xnTsi2.SelectSingleNode("TsiInfo/text()", nmspcMngr)
                             If Not xn Is Nothing Then
                                 TsiConfig2.TsiInfo = xn.Value
                             End If
@@ -412,11 +408,9 @@ Namespace Utility
                     Tsi.TsiList = New DataObjectV74.Device.AdminSetting.Permanent.Parameter.CTsiCollection
                     For Each xnTsi As XmlNode In xnl
                         Dim TsiConfig As CTsiSetting = New CTsiSetting
-                        ' As with the second list, intCounter indexes the n-th Tsi in the whole
-                        ' document, and the deserialized object then replaces these values.
-                        TsiConfig.Destination = xnTsi.SelectNodes("//Tsi/Destination/text()", nmspcMngr).Item(intCounter).Value
-                        TsiConfig.Index = xnTsi.SelectNodes("//Tsi/Index/text()", nmspcMngr).Item(intCounter).Value
-                        xn = xnTsi.SelectNodes("//Tsi/TsiInfo/text()", nmspcMngr).Item(intCounter)
+                        TsiConfig.Destination = xnTsi.SelectSingleNode("Destination", nmspcMngr).InnerText
+                        TsiConfig.Index = xnTsi.SelectSingleNode("Index", nmspcMngr).InnerText
+                        xn = xnTsi.SelectSingleNode("TsiInfo/text()", nmspcMngr)
                         If Not xn Is Nothing Then
                             TsiConfig.TsiInfo = xn.Value
                         End If
@@ -512,10 +506,7 @@ Namespace Utility
                 For Each xnnode As XmlNode In xnList
 
 
-                    ' "//Stamp" also searches the whole document, so i selects the i-th Stamp in
-                    ' the message. That is the same node as xnnode only while every Stamp lies
-                    ' under a StampList.
-                    xn = xnnode.SelectNodes("//Stamp").Item(i)
+                    xn = xnnode
 
                     Dim registShortcut As New CRegistFileStamp
 

@@ -33,6 +33,7 @@ Namespace Utility
             End If
 
             Dim obj As Object = openKey.GetValue(DEBUG_KEY_NAME)
+            openKey.Close()
             ' A missing value also gives "", since Convert.ToString of Nothing returns an empty
             ' string; a DWORD comes back as its decimal text.
             Return Convert.ToString(obj)
@@ -46,6 +47,7 @@ Namespace Utility
             End If
 
             Dim obj As Object = openKey.GetValue(RETRY_KEY_NAME)
+            openKey.Close()
             Return Convert.ToString(obj)
 
         End Function
@@ -57,6 +59,7 @@ Namespace Utility
             End If
 
             Dim obj As Object = openKey.GetValue(DELAY_KEY_NAME)
+            openKey.Close()
             Return Convert.ToString(obj)
         End Function
 
@@ -67,6 +70,7 @@ Namespace Utility
             End If
 
             Dim obj As Object = openKey.GetValue(FILE_WRITE_KEY_NAME)
+            openKey.Close()
             Return Convert.ToString(obj)
         End Function
 
