@@ -38,6 +38,7 @@ Namespace Utility
             ' Convert.ToString turns a missing value into "" and a DWORD into its decimal text,
             ' for example 3 becomes "3".
             Dim val As String = Convert.ToString(reg.GetValue(DEBUG_KEY_NAME))
+            reg.Close()
             Return val
         End Function
 
@@ -48,6 +49,7 @@ Namespace Utility
             End If
 
             Dim val As String = Convert.ToString(reg.GetValue(RETRY_KEY_NAME))
+            reg.Close()
             Return val
         End Function
 
@@ -58,6 +60,7 @@ Namespace Utility
             End If
 
             Dim val As String = Convert.ToString(reg.GetValue(DELAY_KEY_NAME))
+            reg.Close()
             Return val
         End Function
 
@@ -68,6 +71,7 @@ Namespace Utility
             End If
 
             Dim val As String = Convert.ToString(reg.GetValue(FILE_WRITE_KEY_NAME))
+            reg.Close()
             Return val
         End Function
 
