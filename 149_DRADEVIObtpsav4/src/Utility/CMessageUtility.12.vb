@@ -67,7 +67,7 @@ Namespace Utility
                             If Not dummyAbbr.FaxConfiguration.IfaxMode.Capability Is Nothing Then
                                 dummyAbbr.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                             End If
-                            dummyAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                            dummyAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
 
                         End If
                     Case "Fax"
@@ -76,7 +76,7 @@ Namespace Utility
                         ' Unlike the Ifax and SipFax cases, this one reads FaxCommonMode.CommLine
                         ' without a null check. Any exception is caught below and the method
                         ' returns an empty string.
-                        dummyAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                        dummyAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         ' When IsAutoInfo is set, the explicit line value is dropped so only the
                         ' automatic setting is sent.
                         If dummyAbbr.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo Then
@@ -117,7 +117,7 @@ Namespace Utility
                         End If
 
                         If Not abbr.FaxConfiguration Is Nothing AndAlso Not abbr.FaxConfiguration.FaxCommonMode Is Nothing Then
-                            dummyAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                            dummyAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
 
                         End If
                 End Select

@@ -68,11 +68,11 @@ Namespace Utility
 								' IfaxMode object rather than on the one pg holds.
 								nPg.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
 							End If
-							nPg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+							nPg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
 						End If
 					Case "Fax"
 						nPg.SendConfiguration.AddressInfo.FaxMode = pg.SendConfiguration.AddressInfo.FaxMode
-						nPg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+						nPg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
 					Case "Ftp"
 						nPg.SendConfiguration.AddressInfo.FtpServerMode = pg.SendConfiguration.AddressInfo.FtpServerMode
 					Case "WebDav"
@@ -92,7 +92,7 @@ Namespace Utility
 						End If
 
 						If pg.FaxConfiguration IsNot Nothing AndAlso pg.FaxConfiguration.FaxCommonMode IsNot Nothing Then
-							nPg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+							nPg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
 						End If
 					Case "Abbr"
 						nPg.SendConfiguration.AddressInfo.AbbrNo = pg.SendConfiguration.AddressInfo.AbbrNo

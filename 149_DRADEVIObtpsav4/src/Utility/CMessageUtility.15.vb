@@ -177,9 +177,8 @@ Namespace Utility
                     ' <Scan>. Attributes and namespace declarations on the serialized root are not
                     ' carried over.
                     message = "<Scan>" & xmlDoc.SelectSingleNode("//Scan").InnerXml & "</Scan>"
-                    ' Every "Setting" in the string becomes "Info", in element names and text
-                    ' alike. For example, <ContentSettingList> becomes <ContentInfoList>.
-                    message = message.Replace("Setting", "Info")
+                    ' "Setting" becomes "Info" inside the tags only; text values stay as they are.
+                    message = System.Text.RegularExpressions.Regex.Replace(message, "<[^>]*>", Function(m) m.Value.Replace("Setting", "Info"))
                 Else
                     message = ""
                 End If

@@ -452,16 +452,15 @@ Namespace Utility
             Try
                 ' if The IsEnable is false, Delete BoxDesignationNumber
                 Dim isEnable As Boolean = target.MailReceive.MailReceivePrint.CompulsionBox.IsEnable
-                ' This clears BoxDesignationNumber on target itself, not on a copy, so the
-                ' caller's object keeps the change after this returns. Because it is inside the
-                ' Try, a Nothing anywhere along this chain gives Nothing.
+                ' Because it is inside the Try, a Nothing anywhere along this chain gives Nothing.
+                Dim tmpTargetCopy As DataObjectV53.Device.AdminSetting.CDeviceNetworkSetting = target.Copy
                 If isEnable = False Then
                     ' Set Null
-                    target.MailReceive.MailReceivePrint.CompulsionBox.BoxDesignationNumber = Nothing
+                    tmpTargetCopy.MailReceive.MailReceivePrint.CompulsionBox.BoxDesignationNumber = Nothing
                 End If
                 '' Get XML string from XMLSerialise
                 Dim xmlString As String
-                xmlString = GetSerializedXml(target.MailReceive, GetType(CMailReceive), MessageNamespace)
+                xmlString = GetSerializedXml(tmpTargetCopy.MailReceive, GetType(CMailReceive), MessageNamespace)
 
                 '' Set namespace 
                 tmpDoc.LoadXml(xmlString)
@@ -774,13 +773,12 @@ Namespace Utility
 
                 ' defines CSmime.VerificationStrength.CN
                 ' send Nothing -> delete node
-                target.Smime.VerificationStrength.CN = Nothing
+                Dim tmpTargetCopy As DataObjectV53.Device.AdminSetting.CDeviceNetworkSetting = target.Copy
+                tmpTargetCopy.Smime.VerificationStrength.CN = Nothing
 
-                ' CN was cleared on target itself above, not on a copy, so the caller's object
-                ' stays changed after this returns.
                 Dim result As String
 
-                result = GetSerializedXml(target.Smime, GetType(CSmimeSetting), MessageNamespace)
+                result = GetSerializedXml(tmpTargetCopy.Smime, GetType(CSmimeSetting), MessageNamespace)
                 Return result
 
             Catch ex As Exception

@@ -249,11 +249,13 @@ Namespace Utility
 
                         For _interIndex2 = _PfsList.Count - 1 To 0 Step -1
                             _copy.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(_PfsList.Values.Item(_interIndex2))
+                            targetOld.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(_PfsList.Values.Item(_interIndex2))
                         Next
                         _PfsList.Clear()
 
                         For _interIndex2 = _ProtocolList.Count - 1 To 0 Step -1
                             _copy.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(_ProtocolList.Values.Item(_interIndex2))
+                            targetOld.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(_ProtocolList.Values.Item(_interIndex2))
                         Next
                         _ProtocolList.Clear()
                     Else

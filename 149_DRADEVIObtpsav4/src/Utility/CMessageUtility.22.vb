@@ -301,6 +301,7 @@ Namespace Utility
             Dim key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(PATH_REG_KEY, False)
             If key Is Nothing Then Return ""
             Dim debugLogStr As String = Convert.ToString(key.GetValue(DEBUG_KEY_NAME))
+            key.Close()
             Return debugLogStr
         End Function
 
@@ -308,6 +309,7 @@ Namespace Utility
             Dim key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(PATH_REG_KEY, False)
             If key Is Nothing Then Return ""
             Dim apiRetryStr As String = Convert.ToString(key.GetValue(RETRY_KEY_NAME))
+            key.Close()
             Return apiRetryStr
         End Function
 
@@ -315,6 +317,7 @@ Namespace Utility
             Dim key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(PATH_REG_KEY, False)
             If key Is Nothing Then Return ""
             Dim apiDelayStr As String = Convert.ToString(key.GetValue(DELAY_KEY_NAME))
+            key.Close()
             Return apiDelayStr
         End Function
 
@@ -322,6 +325,7 @@ Namespace Utility
             Dim key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(PATH_REG_KEY, False)
             If key Is Nothing Then Return ""
             Dim thresholdStr As String = Convert.ToString(key.GetValue(FILE_WRITE_KEY_NAME))
+            key.Close()
             Return thresholdStr
         End Function
     End Class

@@ -544,14 +544,9 @@ Namespace Utility
                         For Each xmlNodeAppInner As Xml.XmlNode In xmlNodeList
                             TsiSetting = New DataObjectV53.Device.AdminSetting.Permanent.Parameter.CTsiSetting
 
-                            ' Paths that start with // search the whole document, not just
-                            ' xmlNodeAppInner, so count picks the match by its position in
-                            ' document order among every Tsi element. When count is past the end,
-                            ' Item returns Nothing, so a missing Destination or Index throws and
-                            ' the call returns False.
-                            TsiSetting.Destination = xmlNodeAppInner.SelectNodes("//Tsi/Destination/text()", xmlNameTable).Item(count).Value
-                            TsiSetting.Index = xmlNodeAppInner.SelectNodes("//Tsi/Index/text()", xmlNameTable).Item(count).Value
-                            xmlNodeApp = xmlNodeAppInner.SelectNodes("//Tsi/TsiInfo/text()", xmlNameTable).Item(count)
+                            TsiSetting.Destination = xmlNodeAppInner.SelectSingleNode("Destination", xmlNameTable).InnerText
+                            TsiSetting.Index = xmlNodeAppInner.SelectSingleNode("Index", xmlNameTable).InnerText
+                            xmlNodeApp = xmlNodeAppInner.SelectSingleNode("TsiInfo/text()", xmlNameTable)
                             If xmlNodeApp IsNot Nothing Then
                                 TsiSetting.TsiInfo = xmlNodeApp.Value
                             End If
@@ -580,12 +575,9 @@ Namespace Utility
                     For Each xmlNodeAppInner As Xml.XmlNode In xmlNodeList
                         TsiSetting = New DataObjectV53.Device.AdminSetting.Permanent.Parameter.CTsiSetting
 
-                        ' Same whole-document search as the TsiConfiguration2 loop. count1
-                        ' restarts at 0 here, so matches are counted from the first Tsi in the
-                        ' document.
-                        TsiSetting.Destination = xmlNodeAppInner.SelectNodes("//Tsi/Destination/text()", xmlNameTable).Item(count1).Value
-                        TsiSetting.Index = xmlNodeAppInner.SelectNodes("//Tsi/Index/text()", xmlNameTable).Item(count1).Value
-                        xmlNodeApp = xmlNodeAppInner.SelectNodes("//Tsi/TsiInfo/text()", xmlNameTable).Item(count1)
+                        TsiSetting.Destination = xmlNodeAppInner.SelectSingleNode("Destination", xmlNameTable).InnerText
+                        TsiSetting.Index = xmlNodeAppInner.SelectSingleNode("Index", xmlNameTable).InnerText
+                        xmlNodeApp = xmlNodeAppInner.SelectSingleNode("TsiInfo/text()", xmlNameTable)
                         If xmlNodeApp IsNot Nothing Then
                             TsiSetting.TsiInfo = xmlNodeApp.Value
                         End If

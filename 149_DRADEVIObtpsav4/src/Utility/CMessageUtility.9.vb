@@ -83,9 +83,7 @@ Namespace Utility
 				FileListStamp.RegistFileStampList.Clear()
 
 				For Each node As XmlNode In xmlNodeList
-					' "//Stamp" searches the whole document, not just node, so index must step
-					' with the loop to pick the Stamp that matches this iteration.
-					xmlStamp = node.SelectNodes("//Stamp").Item(index)
+					xmlStamp = node
 
 					stamp = New DRADEVIO.bt.psa.v4.DataObjectV53.Device.AdminSetting.Permanent.Parameter.CRegistFileStamp
 					ser = New XmlSerializer(GetType(DRADEVIO.bt.psa.v4.DataObjectV53.Device.AdminSetting.Permanent.Parameter.CRegistFileStamp))
