@@ -64,11 +64,11 @@ Namespace Utility
                                 ' The copied Ifax settings always go out marked as Ifax capable.
                                 cloneAbbr.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                             End If
-                            cloneAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                            cloneAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         End If
                     Case "Fax"
                         cloneAbbr.SendConfiguration.AddressInfo.FaxMode = abbr.SendConfiguration.AddressInfo.FaxMode
-                        cloneAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                        cloneAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         ' When the line is taken automatically, the explicit CommLine value is
                         ' cleared so it is not serialized.
                         If cloneAbbr.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo Then
@@ -105,7 +105,7 @@ Namespace Utility
                         End If
                         If abbr.FaxConfiguration IsNot Nothing AndAlso _
                             abbr.FaxConfiguration.FaxCommonMode IsNot Nothing Then
-                            cloneAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                            cloneAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         End If
                 End Select
 

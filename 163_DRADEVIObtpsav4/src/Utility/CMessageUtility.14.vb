@@ -90,14 +90,14 @@ Namespace Utility
                             If Not pgSend.FaxConfiguration.IfaxMode.Capability Is Nothing Then
                                 pgSend.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                             End If
-                            pgSend.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                            pgSend.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                         End If
 
 
                     ' Fax needs the common fax settings as well as the address.
                     Case "Fax"
                         pgSend.SendConfiguration.AddressInfo.FaxMode = pg.SendConfiguration.AddressInfo.FaxMode
-                        pgSend.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                        pgSend.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
 
                     Case "Ftp"
                         pgSend.SendConfiguration.AddressInfo.FtpServerMode = pg.SendConfiguration.AddressInfo.FtpServerMode
@@ -128,7 +128,7 @@ Namespace Utility
                                 pgSend.FaxConfiguration.NetworkFaxMode = pg.FaxConfiguration.NetworkFaxMode.Copy
                             End If
                             If Not pg.FaxConfiguration.FaxCommonMode Is Nothing Then
-                                pgSend.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                                pgSend.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                             End If
                         End If
 

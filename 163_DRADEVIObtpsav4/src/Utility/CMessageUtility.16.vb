@@ -458,10 +458,8 @@ Namespace Utility
                     tempXml = "<Scan>" & _
                                 xmlDoc.SelectSingleNode("//Scan").InnerXml & _
                                 "</Scan>"
-                    ' This replaces every occurrence of "Setting" in the whole text, in element
-                    ' names and in values alike. Example: PrefixSettingList becomes
-                    ' PrefixInfoList, and ScanFileNameSetting becomes ScanFileNameInfo.
-                    tempXml = tempXml.Replace("Setting", "Info")
+                    ' "Setting" becomes "Info" inside the tags only; text values stay as they are.
+                    tempXml = System.Text.RegularExpressions.Regex.Replace(tempXml, "<[^>]*>", Function(m) m.Value.Replace("Setting", "Info"))
                 Else
                     ' An empty string means there is nothing to send.
                     tempXml = ""

@@ -458,9 +458,6 @@ Partial Public Class CMessageUtility
         value.Append(String.Format("<ZoomDisplay>{0}</ZoomDisplay>", ToSafeHtml(PanelPermanentSetting.SoftKeySetting.ZoomDisplay)))
         value.Append(String.Format("<SlideMenuTheme>{0}</SlideMenuTheme>", ToSafeHtml(PanelPermanentSetting.SoftKeySetting.SlideMenuTheme)))
         value.Append("<SoftkeyList>")
-        ' ArraySize is the constant 5 and does not depend on PanelSize or on how many Softkey
-        ' elements the loop writes.
-        value.Append(String.Format("<ArraySize>{0}</ArraySize>", 5))
         ' This is an exact Double comparison. Only a value equal to the literal 10.1 selects the
         ' larger range, and a computed 10.0999999 does not.
         If (PanelSize.Equals(10.1)) Then
@@ -468,6 +465,7 @@ Partial Public Class CMessageUtility
         Else
             Maxsoftkey = 4
         End If
+        value.Append(String.Format("<ArraySize>{0}</ArraySize>", Maxsoftkey + 1))
         ' With PanelSize 10.1, indices 0 to 5 give six Softkey elements. Any other size uses
         ' indices 0 to 4 and gives five. SoftkeyList must hold at least Maxsoftkey + 1 items.
         For i As Integer = 0 To Maxsoftkey

@@ -226,19 +226,17 @@ Partial Public Class CMessageUtility
         Dim xmlElement As Xml.XmlElement
         Try
             Dim content As String
-            ' These assignments change the caller's IPFiltering object, and the cleared members
-            ' stay cleared after return. Address filtering sends the serialized lists; otherwise
-            ' the packet-filtering XML is built by hand.
-            If target.IPFiltering.IsIPAddressFilteringEnable = True Then
-                target.IPFiltering.PacketFiltering = Nothing
-                content = CXmlSerializeUtility.GetSerializedXml(target.IPFiltering, _
+            Dim tmpTargetCopy As CDeviceNetworkSetting = target.Copy
+            If tmpTargetCopy.IPFiltering.IsIPAddressFilteringEnable = True Then
+                tmpTargetCopy.IPFiltering.PacketFiltering = Nothing
+                content = CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.IPFiltering, _
                                                                 GetType(Network.CIPFiltering), MessageNamespace)
             Else
-                target.IPFiltering.Admission = Nothing
-                target.IPFiltering.Rejection = Nothing
-                target.IPFiltering.IPv6Admission = Nothing
-                target.IPFiltering.IPv6Rejection = Nothing
-                content = GetPacketFilteringData(target.IPFiltering)
+                tmpTargetCopy.IPFiltering.Admission = Nothing
+                tmpTargetCopy.IPFiltering.Rejection = Nothing
+                tmpTargetCopy.IPFiltering.IPv6Admission = Nothing
+                tmpTargetCopy.IPFiltering.IPv6Rejection = Nothing
+                content = GetPacketFilteringData(tmpTargetCopy.IPFiltering)
             End If
             ' If GetPacketFilteringData returned Nothing, LoadXml throws and the outer Catch
             ' returns Nothing.
@@ -252,7 +250,7 @@ Partial Public Class CMessageUtility
                 ' Each non-empty AddressRangeList gets its element count as a first child
                 ' ArraySize, e.g. three ranges give <ArraySize>3</ArraySize> before the first
                 ' AddressRange. An empty list gets no ArraySize.
-                If target.IPFiltering.IsIPAddressFilteringEnable = True Then
+                If tmpTargetCopy.IPFiltering.IsIPAddressFilteringEnable = True Then
                     ' Admission/AddressRangeList
                     xmlNodeList = xmlDocument.SelectNodes("//Admission/AddressRangeList/AddressRange")
                     If xmlNodeList.Count > 0 Then

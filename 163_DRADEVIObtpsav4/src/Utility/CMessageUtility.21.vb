@@ -87,13 +87,12 @@ Namespace Utility
 
             Try
                 ''---START V4.1 要件No.10 強制蓄積ボックスNo格納処理追加
-                If target.MailReceive.MailReceivePrint.CompulsionBox.IsEnable = False Then
-                    ' This clears the box number on the passed target itself; no copy is taken in
-                    ' this method.
-                    target.MailReceive.MailReceivePrint.CompulsionBox.BoxDesignationNumber = Nothing
+                Dim tmpTargetCopy As DataObjectV71.Device.AdminSetting.CDeviceNetworkSetting = target.Copy
+                If tmpTargetCopy.MailReceive.MailReceivePrint.CompulsionBox.IsEnable = False Then
+                    tmpTargetCopy.MailReceive.MailReceivePrint.CompulsionBox.BoxDesignationNumber = Nothing
                 End If
                 ''---END V4.1;
-                buf = CXmlSerializeUtility.GetSerializedXml(target.MailReceive, GetType(DataObjectV71.Device.AdminSetting.Network.CMailReceive), MessageNamespace)
+                buf = CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.MailReceive, GetType(DataObjectV71.Device.AdminSetting.Network.CMailReceive), MessageNamespace)
 
                 'メッセージに要素数を挿入
                 Dim nodeList As Xml.XmlNodeList
@@ -434,11 +433,10 @@ Namespace Utility
             Dim buf As String            'メッセージのXML文字列
 
             Try
-                ' The passed target is changed here, not a copy. Only the CN of the verification
-                ' strength is cleared before serializing.
-                target.Smime.VerificationStrength.CN = Nothing '検証強度設定のみ
+                Dim tmpTargetCopy As DataObjectV71.Device.AdminSetting.CDeviceNetworkSetting = target.Copy
+                tmpTargetCopy.Smime.VerificationStrength.CN = Nothing '検証強度設定のみ
 
-                buf = CXmlSerializeUtility.GetSerializedXml(target.Smime, GetType(DataObjectV71.Device.AdminSetting.Network.CSmimeSetting), MessageNamespace)
+                buf = CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.Smime, GetType(DataObjectV71.Device.AdminSetting.Network.CSmimeSetting), MessageNamespace)
                 Return buf
 
             Catch ex As Exception

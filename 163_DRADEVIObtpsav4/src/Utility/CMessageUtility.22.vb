@@ -130,12 +130,14 @@ Partial Public Class CMessageUtility
                     'CorrespondencePartAddress
                     For key As Integer = listCorrespondencePartAddressNo.Count - 1 To 0 Step -1
                         work.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(listCorrespondencePartAddressNo.Values(key))
+                        targetOld.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(listCorrespondencePartAddressNo.Values(key))
                     Next
                     listCorrespondencePartAddressNo.Clear()
 
                     'ProtocolAssign
                     For key As Integer = listProtocolAssignNo.Count - 1 To 0 Step -1
                         work.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(listProtocolAssignNo.Values(key))
+                        targetOld.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(listProtocolAssignNo.Values(key))
                     Next
                     listProtocolAssignNo.Clear()
                 Else

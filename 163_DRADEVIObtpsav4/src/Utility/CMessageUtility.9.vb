@@ -410,13 +410,9 @@ Partial Public Class CMessageUtility
                     For Each TsiNode As XmlNode In NodesTsiList
                         TsiSetting = New Parameter.CTsiSetting
 
-                        ' The leading "//" searches the whole document, not just TsiNode, so
-                        ' iIndex2 picks the n-th match in document order. XmlNodeList.Item returns
-                        ' Nothing past the end, and the required Destination and Index then throw,
-                        ' which the Catch turns into False.
-                        TsiSetting.Destination = TsiNode.SelectNodes("//Tsi/Destination/text()", ns).Item(iIndex2).Value
-                        TsiSetting.Index = TsiNode.SelectNodes("//Tsi/Index/text()", ns).Item(iIndex2).Value
-                        XmlNode = TsiNode.SelectNodes("//Tsi/TsiInfo/text()", ns).Item(iIndex2)
+                        TsiSetting.Destination = TsiNode.SelectSingleNode("Destination", ns).InnerText
+                        TsiSetting.Index = TsiNode.SelectSingleNode("Index", ns).InnerText
+                        XmlNode = TsiNode.SelectSingleNode("TsiInfo/text()", ns)
                         If XmlNode IsNot Nothing Then
                             TsiSetting.TsiInfo = XmlNode.Value
                         End If
@@ -444,11 +440,9 @@ Partial Public Class CMessageUtility
 
                 For Each TsiNode As XmlNode In Nodes
                     TsiSetting = New Parameter.CTsiSetting
-                    ' Same document-wide lookup and the same replace-on-deserialize rule as the
-                    ' TsiConfiguration2 loop. iIndex counts only this loop's passes.
-                    TsiSetting.Destination = TsiNode.SelectNodes("//Tsi/Destination/text()", ns).Item(iIndex).Value
-                    TsiSetting.Index = TsiNode.SelectNodes("//Tsi/Index/text()", ns).Item(iIndex).Value
-                    XmlNode = TsiNode.SelectNodes("//Tsi/TsiInfo/text()", ns).Item(iIndex)
+                    TsiSetting.Destination = TsiNode.SelectSingleNode("Destination", ns).InnerText
+                    TsiSetting.Index = TsiNode.SelectSingleNode("Index", ns).InnerText
+                    XmlNode = TsiNode.SelectSingleNode("TsiInfo/text()", ns)
                     If XmlNode IsNot Nothing Then
                         TsiSetting.TsiInfo = XmlNode.Value
                     End If
@@ -570,10 +564,7 @@ Partial Public Class CMessageUtility
             FileListStamp.RegistFileStampList.Clear()
 
             For Each XmlNode_Recv As XmlNode In XmlNodes
-                ' "//Stamp" from a context node matches every Stamp element in the document.
-                ' idx_Stamp takes the n-th in document order, which is XmlNode_Recv itself only
-                ' when every Stamp sits under StampList.
-                XmlNode = XmlNode_Recv.SelectNodes("//Stamp").Item(idx_Stamp)
+                XmlNode = XmlNode_Recv
 
                 'XMLデシリアライズ
                 Dim registFile As New DataObjectV71.Device.AdminSetting.Permanent.Parameter.CRegistFileStamp

@@ -27,7 +27,9 @@ Namespace Utility
             End If
 
             ' 値の取得
-            Return Convert.ToString(rgkKey.GetValue(DEBUG_KEY_NAME))
+            Dim value As String = Convert.ToString(rgkKey.GetValue(DEBUG_KEY_NAME))
+            rgkKey.Close()
+            Return value
 
         End Function
 
@@ -42,7 +44,9 @@ Namespace Utility
             End If
 
             ' 値の取得
-            Return Convert.ToString(rgkKey.GetValue(RETRY_KEY_NAME))
+            Dim value As String = Convert.ToString(rgkKey.GetValue(RETRY_KEY_NAME))
+            rgkKey.Close()
+            Return value
         End Function
 
         ''' <summary>
@@ -56,7 +60,9 @@ Namespace Utility
             End If
 
             ' 値の取得
-            Return Convert.ToString(rgkKey.GetValue(DELAY_KEY_NAME))
+            Dim value As String = Convert.ToString(rgkKey.GetValue(DELAY_KEY_NAME))
+            rgkKey.Close()
+            Return value
 
         End Function
 
@@ -71,7 +77,9 @@ Namespace Utility
             End If
 
             ' 値の取得
-            Return Convert.ToString(rgkKey.GetValue(FILE_WRITE_KEY_NAME))
+            Dim value As String = Convert.ToString(rgkKey.GetValue(FILE_WRITE_KEY_NAME))
+            rgkKey.Close()
+            Return value
         End Function
 
     End Class
