@@ -85,14 +85,14 @@ Partial Public Class CMessageUtility
                             ' Capability exists, whatever abbr holds.
                             AbbrCopy.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                         End If
-                        AbbrCopy.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                        AbbrCopy.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                     End If
                 Case "Fax"
                     AbbrCopy.SendConfiguration.AddressInfo.FaxMode = abbr.SendConfiguration.AddressInfo.FaxMode
                     ' Unlike the other fax branches, this one expects FaxConfiguration,
                     ' FaxCommonMode and CommLine to be non-null. Otherwise the exception is caught
                     ' below and the function returns "".
-                    AbbrCopy.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                    AbbrCopy.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                     ' With IsAutoInfo set, the explicit CommLine value is dropped so only the auto
                     ' setting is sent.
                     If AbbrCopy.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo Then
@@ -125,7 +125,7 @@ Partial Public Class CMessageUtility
                         AbbrCopy.FaxConfiguration.NetworkFaxMode = abbr.FaxConfiguration.NetworkFaxMode.Copy
                     End If
                     If abbr.FaxConfiguration IsNot Nothing AndAlso abbr.FaxConfiguration.FaxCommonMode IsNot Nothing Then
-                        AbbrCopy.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                        AbbrCopy.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                     End If
             End Select
             ' InOutSide is dropped only when Enable is exactly an empty string. An Enable of

@@ -79,14 +79,14 @@ Namespace Utility
                                 If sub_pg.FaxConfiguration.IfaxMode.Capability IsNot Nothing Then
                                     sub_pg.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                                 End If
-                                sub_pg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                                sub_pg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                             End If
                         End If
                     Case "Fax"
                         sub_pg.SendConfiguration.AddressInfo.FaxMode = pg.SendConfiguration.AddressInfo.FaxMode
                         ' This case reads pg.FaxConfiguration without the Nothing check used in
                         ' the Ifax, SipFax and IPAddressFax cases.
-                        sub_pg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                        sub_pg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                     Case "Ftp"
                         sub_pg.SendConfiguration.AddressInfo.FtpServerMode = pg.SendConfiguration.AddressInfo.FtpServerMode
                     Case "WebDav"
@@ -114,7 +114,7 @@ Namespace Utility
                         End If
                         If pg.FaxConfiguration IsNot Nothing Then
                             If pg.FaxConfiguration.FaxCommonMode IsNot Nothing Then
-                                sub_pg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                                sub_pg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                             End If
                         End If
                     Case "Abbr"

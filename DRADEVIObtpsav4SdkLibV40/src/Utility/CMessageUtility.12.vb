@@ -401,9 +401,8 @@ Partial Public Class CMessageUtility
                 ' Rewraps the inner content of the serialized Scan element in a bare <Scan> tag,
                 ' so the root's namespace and attributes are not carried over.
                 xmlstr = "<Scan>" & oXmlDoc.SelectSingleNode("//Scan").InnerXml & "</Scan>"
-                ' This is a substring replacement over the whole text. ContentSettingList becomes
-                ' ContentInfoList, and any value containing "Setting" changes too.
-                xmlstr = xmlstr.Replace("Setting", "Info")
+                ' "Setting" becomes "Info" inside the tags only; text values stay as they are.
+                xmlstr = System.Text.RegularExpressions.Regex.Replace(xmlstr, "<[^>]*>", Function(m) m.Value.Replace("Setting", "Info"))
                 Return xmlstr
             End If
             ' Nothing differs from oldScan, so an empty string here means no scan message.

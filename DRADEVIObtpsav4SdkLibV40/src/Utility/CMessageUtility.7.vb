@@ -233,14 +233,9 @@ Namespace Utility
                     For Each tsiNode In tmpContentInfoNodeList
                         Dim SerialzedObject As XmlSerializer
                         element = New CTsiSetting()
-                        ' Paths starting with // search the whole document, not just tsiNode, so
-                        ' Index picks the Index-th Destination overall. That matches the current
-                        ' Tsi only while every Tsi carries exactly one Destination and one Index.
-                        element.Destination = tsiNode.SelectNodes("//Tsi/Destination/text()", xmlNsMgr).Item(Index).Value
-                        element.Index = tsiNode.SelectNodes("//Tsi/Index/text()", xmlNsMgr).Item(Index).Value
-                        ' TsiInfo may be absent. Item returns Nothing once Index passes the end of
-                        ' the list, and the field is then left unset.
-                        tmpContentInfoNode = tsiNode.SelectNodes("//Tsi/TsiInfo/text()", xmlNsMgr).Item(Index)
+                        element.Destination = tsiNode.SelectSingleNode("Destination", xmlNsMgr).InnerText
+                        element.Index = tsiNode.SelectSingleNode("Index", xmlNsMgr).InnerText
+                        tmpContentInfoNode = tsiNode.SelectSingleNode("TsiInfo/text()", xmlNsMgr)
                         If tmpContentInfoNode IsNot Nothing Then
                             element.TsiInfo = tmpContentInfoNode.Value
                         End If
@@ -315,10 +310,7 @@ Namespace Utility
                 FileListStamp.RegistFileStampList.Clear()
 
                 For Each xmlStampNode In xmlStampNodeList
-                    ' The // path searches the whole document, so this takes the Index-th Stamp
-                    ' anywhere. That is the loop's own node only when no Stamp outside StampList
-                    ' comes before it.
-                    xmlStampNode = xmlStampNode.SelectNodes("//Stamp").Item(Index)
+                    xmlStampNode = xmlStampNode
 
                     element = New CRegistFileStamp
 
