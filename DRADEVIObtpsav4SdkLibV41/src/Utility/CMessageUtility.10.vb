@@ -74,14 +74,14 @@ Partial Public Class CMessageUtility
                             If .FaxConfiguration.IfaxMode.Capability IsNot Nothing Then
                                 .FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                             End If
-                            .FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                            .FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                         End If
 
                     ' Unlike the other fax modes, this branch reads pg.FaxConfiguration without a
                     ' null check. A preset without it ends in the exception path and returns "".
                     Case "Fax"
                         .SendConfiguration.AddressInfo.FaxMode = pg.SendConfiguration.AddressInfo.FaxMode
-                        .FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                        .FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
 
                     Case "Ftp"
                         .SendConfiguration.AddressInfo.FtpServerMode = pg.SendConfiguration.AddressInfo.FtpServerMode
@@ -104,7 +104,7 @@ Partial Public Class CMessageUtility
                             .FaxConfiguration.NetworkFaxMode = pg.FaxConfiguration.NetworkFaxMode.Copy()
                         End If
                         If pg.FaxConfiguration IsNot Nothing AndAlso pg.FaxConfiguration.FaxCommonMode IsNot Nothing Then
-                            .FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                            .FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                         End If
 
                     Case "Abbr"

@@ -462,10 +462,8 @@ Partial Public Class CMessageUtility
                 ' Takes the content of the first Scan element and wraps it in a bare Scan tag, so
                 ' attributes and namespace declarations on the serialized root are not sent.
                 retMessage = "<Scan>" & xmlDoc.SelectSingleNode("//Scan").InnerXml & "</Scan>"
-                ' This is a plain text replace over the whole message, values included.
-                ' ContentSettingList becomes ContentInfoList, and "Setting" inside Content text is
-                ' changed as well.
-                retMessage = retMessage.Replace("Setting", "Info")
+                ' "Setting" becomes "Info" inside the tags only; text values stay as they are.
+                retMessage = System.Text.RegularExpressions.Regex.Replace(retMessage, "<[^>]*>", Function(m) m.Value.Replace("Setting", "Info"))
 
             Else
 

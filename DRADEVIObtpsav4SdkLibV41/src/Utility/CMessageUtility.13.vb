@@ -722,9 +722,10 @@ Namespace Utility
                                                         , ByVal MessageNamespace As String) As String
 
             Try
-                target.Smime.VerificationStrength.CN = Nothing
+                Dim tmpTargetCopy As Device.AdminSetting.CDeviceNetworkSetting = target.Copy
+                tmpTargetCopy.Smime.VerificationStrength.CN = Nothing
 
-                Dim retXML As String = CXmlSerializeUtility.GetSerializedXml(target.Smime, GetType(Network.CSmimeSetting), MessageNamespace)
+                Dim retXML As String = CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.Smime, GetType(Network.CSmimeSetting), MessageNamespace)
                 Return retXML
 
             Catch ex As Exception

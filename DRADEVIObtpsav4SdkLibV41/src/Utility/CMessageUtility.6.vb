@@ -443,12 +443,9 @@ Namespace Utility
                         Tsi.TsiConfiguration2.TsiList = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Permanent.Parameter.CTsiCollection
                         For Each xmlNode2 As XmlNode In xmlNodeList2
                             setting = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Permanent.Parameter.CTsiSetting
-                            ' A path starting with "//" searches the whole document, not only
-                            ' xmlNode2. cTsi1 therefore picks the match at the same position as
-                            ' this Tsi among all Tsi elements in the message.
-                            setting.Destination = xmlNode2.SelectNodes("//Tsi/Destination/text()", xmlNsmgr).Item(cTsi1).Value
-                            setting.Index = xmlNode2.SelectNodes("//Tsi/Index/text()", xmlNsmgr).Item(cTsi1).Value
-                            xmlNode = xmlNode2.SelectNodes("//Tsi/TsiInfo/text()", xmlNsmgr).Item(cTsi1)
+                            setting.Destination = xmlNode2.SelectSingleNode("Destination", xmlNsmgr).InnerText
+                            setting.Index = xmlNode2.SelectSingleNode("Index", xmlNsmgr).InnerText
+                            xmlNode = xmlNode2.SelectSingleNode("TsiInfo/text()", xmlNsmgr)
                             If xmlNode IsNot Nothing Then
                                 setting.TsiInfo = xmlNode.Value
                             End If
@@ -471,9 +468,9 @@ Namespace Utility
                     Tsi.TsiList = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Permanent.Parameter.CTsiCollection
                     For Each xmlNde As XmlNode In xmlNodeList
                         setting = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Permanent.Parameter.CTsiSetting
-                        setting.Destination = xmlNde.SelectNodes("//Tsi/Destination/text()", xmlNsmgr).Item(cTsi2).Value
-                        setting.Index = xmlNde.SelectNodes("//Tsi/Index/text()", xmlNsmgr).Item(cTsi2).Value
-                        xmlNode = xmlNde.SelectNodes("//Tsi/TsiInfo/text()", xmlNsmgr).Item(cTsi2)
+                        setting.Destination = xmlNde.SelectSingleNode("Destination", xmlNsmgr).InnerText
+                        setting.Index = xmlNde.SelectSingleNode("Index", xmlNsmgr).InnerText
+                        xmlNode = xmlNde.SelectSingleNode("TsiInfo/text()", xmlNsmgr)
                         If xmlNode IsNot Nothing Then
                             setting.TsiInfo = xmlNode.Value
                         End If
@@ -557,9 +554,7 @@ Namespace Utility
                 ' far, or none.
                 FileListStamp.RegistFileStampList.Clear()
                 For Each xmlNode3 As XmlNode In xmlNodeList
-                    ' "//Stamp" searches the whole document, so count picks the Stamp at the same
-                    ' position as xmlNode3 among all Stamp elements in the message.
-                    xmlNode2 = xmlNode3.SelectNodes("//Stamp").Item(count)
+                    xmlNode2 = xmlNode3
                     setting = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Permanent.Parameter.CRegistFileStamp
                     objSer = New XmlSerializer(GetType(DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Permanent.Parameter.CRegistFileStamp))
                     ' Deserialization succeeds only if CRegistFileStamp accepts Stamp as its root

@@ -499,8 +499,8 @@ Namespace Utility
 
 				Select Case key.SendConfiguration.AddressInfo.SendMode
 					Case "Email"
-						' The mode objects are assigned by reference from abbr, so the port and
-						' comm-line edits below also change the objects abbr holds.
+						' The mode objects are assigned by reference from abbr, so the port
+						' edits below also change the objects abbr holds.
 						key.SendConfiguration.AddressInfo.EmailMode = abbr.SendConfiguration.AddressInfo.EmailMode
 					Case "Smb"
 						key.SendConfiguration.AddressInfo.SmbMode = abbr.SendConfiguration.AddressInfo.SmbMode
@@ -517,12 +517,12 @@ Namespace Utility
 								key.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
 							End If
 
-							key.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+							key.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
 						End If
 						'BTFAX1-618
 					Case "Fax"
 						key.SendConfiguration.AddressInfo.FaxMode = abbr.SendConfiguration.AddressInfo.FaxMode
-						key.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+						key.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
 						'通信プロトコルがAutoの場合は通信回線を空白にする
 						If key.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo = True Then
 							key.FaxConfiguration.FaxCommonMode.CommLine.CommLine = Nothing
@@ -555,7 +555,7 @@ Namespace Utility
 						End If
 						'BTFAX1-618
 						If abbr.FaxConfiguration IsNot Nothing AndAlso abbr.FaxConfiguration.FaxCommonMode IsNot Nothing Then
-							key.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+							key.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
 						End If
 						'BTFAX1-618
 				End Select
