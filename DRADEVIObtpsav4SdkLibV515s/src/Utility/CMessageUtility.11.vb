@@ -185,14 +185,14 @@ Partial Public Class CMessageUtility
                         If workObject.FaxConfiguration.IfaxMode.Capability Is Nothing = False Then
                             workObject.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                         End If
-                        workObject.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                        workObject.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                     End If
                 Case "Fax"
                     workObject.SendConfiguration.AddressInfo.FaxMode = abbr.SendConfiguration.AddressInfo.FaxMode
                     ' Unlike the other fax cases, this one has no null check. A Fax entry must
                     ' carry FaxConfiguration, FaxCommonMode and CommLine, or the exception is
                     ' caught and "" is returned.
-                    workObject.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                    workObject.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                     If workObject.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo Then
                         'AutoInfoが有効ならCommLineは不要
                         workObject.FaxConfiguration.FaxCommonMode.CommLine.CommLine = Nothing
@@ -224,7 +224,7 @@ Partial Public Class CMessageUtility
                         workObject.FaxConfiguration.NetworkFaxMode = abbr.FaxConfiguration.NetworkFaxMode.Copy()
                     End If
                     If abbr.FaxConfiguration Is Nothing = False AndAlso abbr.FaxConfiguration.FaxCommonMode Is Nothing = False Then
-                        workObject.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                        workObject.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                     End If
             End Select
 

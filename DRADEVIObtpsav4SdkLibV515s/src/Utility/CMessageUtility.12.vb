@@ -84,7 +84,7 @@ Namespace Utility
                                 ' the IfaxMode taken into the message, whatever pg held.
                                 newProgramKey.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                             End If
-                            newProgramKey.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                            newProgramKey.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                         End If
 
                     Case "Fax"
@@ -92,7 +92,7 @@ Namespace Utility
                         ' Unlike the Ifax, SipFax and IPAddressFax branches, this reads
                         ' pg.FaxConfiguration without a null check. A Fax program therefore must
                         ' carry a FaxConfiguration, or the handler below returns an empty string.
-                        newProgramKey.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                        newProgramKey.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
 
                     Case "Ftp"
                         newProgramKey.SendConfiguration.AddressInfo.FtpServerMode = pg.SendConfiguration.AddressInfo.FtpServerMode
@@ -121,7 +121,7 @@ Namespace Utility
                         End If
 
                         If Not pg.FaxConfiguration Is Nothing AndAlso Not pg.FaxConfiguration.FaxCommonMode Is Nothing Then
-                            newProgramKey.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                            newProgramKey.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                         End If
 
                     Case "Abbr"

@@ -163,9 +163,8 @@ Namespace Utility
                     ' Only the inner markup of the first Scan element is kept, wrapped in a bare
                     ' Scan tag. Its attributes and namespace declarations are dropped.
                     serializedXml = "<Scan>" & xmlDoc.SelectSingleNode("//Scan").InnerXml & "</Scan>"
-                    ' This replacement runs on the whole fragment text, element names and values
-                    ' alike. Every "Setting" substring becomes "Info".
-                    serializedXml = serializedXml.Replace("Setting", "Info")
+                    ' "Setting" becomes "Info" inside the tags only; text values stay as they are.
+                    serializedXml = System.Text.RegularExpressions.Regex.Replace(serializedXml, "<[^>]*>", Function(m) m.Value.Replace("Setting", "Info"))
                 Else
                     serializedXml = ""
                 End If

@@ -393,9 +393,10 @@ Partial Public Class CMessageUtility
         Dim serialized As String
         Try
             '受信時にCN項目が無くても機器が問題なくとも対応策が無いため、S/MIME受信時のCN検証の有無がないにも関わらずCNがある場合にはCNを無視するようにする
-            target.Smime.VerificationStrength.CN = Nothing
+            Dim tmpTargetCopy As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.AdminSetting.CDeviceNetworkSetting = target.Copy
+            tmpTargetCopy.Smime.VerificationStrength.CN = Nothing
 
-            serialized = CXmlSerializeUtility.GetSerializedXml(target.Smime, GetType(DRADEVIO.bt.psa.v4.DataObjectV515s.Device.AdminSetting.Network.CSmimeSetting), MessageNamespace)
+            serialized = CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.Smime, GetType(DRADEVIO.bt.psa.v4.DataObjectV515s.Device.AdminSetting.Network.CSmimeSetting), MessageNamespace)
             Return serialized
         Catch ex As Exception
             Return Nothing

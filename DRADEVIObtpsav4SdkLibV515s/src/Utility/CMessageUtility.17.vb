@@ -120,10 +120,12 @@ Partial Public Class CMessageUtility
                     listOfSaNotChange.Clear()
                     For i As Integer = listOfPfsNotChange.Count - 1 To 0 Step -1
                         newobj.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(listOfPfsNotChange.Values.Item(i))
+                        targetOld.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(listOfPfsNotChange.Values.Item(i))
                     Next
                     listOfPfsNotChange.Clear()
                     For i As Integer = listOfProtocolNotChange.Count - 1 To 0 Step -1
                         newobj.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(listOfProtocolNotChange.Values.Item(i))
+                        targetOld.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(listOfProtocolNotChange.Values.Item(i))
                     Next
                     listOfProtocolNotChange.Clear()
 

@@ -169,13 +169,9 @@ Namespace Utility
                             ' Serialize custom collection
                             _tsiSettings = New Device.AdminSetting.Permanent.Parameter.CTsiSetting()
 
-                            ' A path starting with "//" searches the whole document, not just this
-                            ' node. Item(j) therefore picks the j-th Tsi/Destination in document
-                            ' order, and j must advance once per loop pass. If there is no j-th
-                            ' match, Item returns Nothing and .Value throws.
-                            _tsiSettings.Destination = _xmlNode_Tsi2.SelectNodes("//Tsi/Destination/text()", _xmlMng).Item(j).Value
-                            _tsiSettings.Index = _xmlNode_Tsi2.SelectNodes("//Tsi/Index/text()", _xmlMng).Item(j).Value
-                            _node_Serialize = _xmlNode_Tsi2.SelectNodes("//Tsi/TsiInfo/text()", _xmlMng).Item(j)
+                            _tsiSettings.Destination = _xmlNode_Tsi2.SelectSingleNode("Destination", _xmlMng).InnerText
+                            _tsiSettings.Index = _xmlNode_Tsi2.SelectSingleNode("Index", _xmlMng).InnerText
+                            _node_Serialize = _xmlNode_Tsi2.SelectSingleNode("TsiInfo/text()", _xmlMng)
                             If Not _node_Serialize Is Nothing Then _tsiSettings.TsiInfo = _node_Serialize.Value
 
                             ' Serialize group Tsi2 config
@@ -205,11 +201,9 @@ Namespace Utility
                         ' Serialize custom collection
                         _tsiSettings = New Device.AdminSetting.Permanent.Parameter.CTsiSetting()
 
-                        ' Same document-wide lookup as above, indexed by i. The counter i is
-                        ' separate from j, so the two lists are counted independently.
-                        _tsiSettings.Destination = _xmlNode_Tsi.SelectNodes("//Tsi/Destination/text()", _xmlMng).Item(i).Value
-                        _tsiSettings.Index = _xmlNode_Tsi.SelectNodes("//Tsi/Index/text()", _xmlMng).Item(i).Value
-                        _node_Serialize = _xmlNode_Tsi.SelectNodes("//Tsi/TsiInfo/text()", _xmlMng).Item(i)
+                        _tsiSettings.Destination = _xmlNode_Tsi.SelectSingleNode("Destination", _xmlMng).InnerText
+                        _tsiSettings.Index = _xmlNode_Tsi.SelectSingleNode("Index", _xmlMng).InnerText
+                        _node_Serialize = _xmlNode_Tsi.SelectSingleNode("TsiInfo/text()", _xmlMng)
                         If Not _node_Serialize Is Nothing Then _tsiSettings.TsiInfo = _node_Serialize.Value
 
                         ' Serialize group Tsi config
@@ -290,10 +284,7 @@ Namespace Utility
                 _xmlNodeList_Stamp = _xmlDoc.SelectNodes("//StampList/Stamp")
                 FileListStamp.RegistFileStampList.Clear()
                 For Each xmlNode As XmlNode In _xmlNodeList_Stamp
-                    ' "//Stamp" searches the whole document, so idx selects the idx-th Stamp in
-                    ' document order. This matches the loop's own node only when every Stamp in
-                    ' the message lies under StampList.
-                    element = xmlNode.SelectNodes("//Stamp").Item(idx)
+                    element = xmlNode
                     _registFileStampSetting = New DataObjectV515s.Device.AdminSetting.Permanent.Parameter.CRegistFileStamp()
 
                     _serializer = New XmlSerializer(GetType(DataObjectV515s.Device.AdminSetting.Permanent.Parameter.CRegistFileStamp))
