@@ -201,14 +201,14 @@ Partial Public Class CMessageUtility
                                 .FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                             End If
 
-                            .FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                            .FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         End If
                     Case "Fax"
                         .SendConfiguration.AddressInfo.FaxMode = abbr.SendConfiguration.AddressInfo.FaxMode
                         ' Unlike the other fax cases, this one has no null check, so
                         ' abbr.FaxConfiguration.FaxCommonMode and its CommLine must be set or the
                         ' method returns "".
-                        .FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                        .FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         If .FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo Then
                             ' With automatic line selection, the explicit CommLine value is
                             ' dropped from the message.
@@ -242,7 +242,7 @@ Partial Public Class CMessageUtility
                             .FaxConfiguration.NetworkFaxMode = abbr.FaxConfiguration.NetworkFaxMode.Copy()
                         End If
                         If Not abbr.FaxConfiguration Is Nothing AndAlso Not abbr.FaxConfiguration.FaxCommonMode Is Nothing Then
-                            .FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                            .FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         End If
                 End Select
 

@@ -73,11 +73,11 @@ Namespace Utility
                                 ' they are sent.
                                 prg.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                             End If
-                            prg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                            prg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                         End If
                     Case "Fax"
                         prg.SendConfiguration.AddressInfo.FaxMode = pg.SendConfiguration.AddressInfo.FaxMode
-                        prg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                        prg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                     Case "Ftp"
                         prg.SendConfiguration.AddressInfo.FtpServerMode = pg.SendConfiguration.AddressInfo.FtpServerMode
                     Case "WebDav"
@@ -97,7 +97,7 @@ Namespace Utility
                         End If
 
                         If (Not pg.FaxConfiguration Is Nothing AndAlso Not pg.FaxConfiguration.FaxCommonMode Is Nothing) Then
-                            prg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                            prg.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                         End If
                     Case "Abbr"
                         prg.SendConfiguration.AddressInfo.AbbrNo = pg.SendConfiguration.AddressInfo.AbbrNo

@@ -464,13 +464,12 @@ Namespace Utility
                 If isArraySize Then
                     ' When anything is to be sent, the root is rebuilt as a bare <Scan> around the
                     ' inner XML of the first Scan element, so attributes on the serialized root
-                    ' are not carried over. The Replace that follows is plain text over the whole
-                    ' message: every "Setting" becomes "Info", in element names and in values
-                    ' alike.
+                    ' are not carried over. The Replace that follows renames "Setting" to "Info"
+                    ' inside the tags only; text values stay as they are.
                     resXml = "<Scan>" + doc.SelectSingleNode("//Scan").InnerXml + "</Scan>"
 
                     'XmlSerializerを使った場合、Setting->Infoになってしまった要素をここで書き換える
-                    resXml = resXml.Replace("Setting", "Info")
+                    resXml = System.Text.RegularExpressions.Regex.Replace(resXml, "<[^>]*>", Function(m) m.Value.Replace("Setting", "Info"))
 
                     Return resXml
                 End If

@@ -537,7 +537,6 @@ Namespace Utility
             SendText.Append(String.Format("<SlideMenuTheme>{0}</SlideMenuTheme>", ToSafeHtml(PanelPermanentSetting.SoftKeySetting.SlideMenuTheme)))
             SendText.Append("<SoftkeyList>")
 
-            SendText.Append(String.Format("<ArraySize>{0}</ArraySize>", 5))
             ' Double.Equals compares exactly, so only a value identical to the literal 10.1
             ' selects the larger key range. A size computed by arithmetic can differ in the last
             ' bit and fall to the smaller one.
@@ -546,6 +545,7 @@ Namespace Utility
             Else
                 Count = 4
             End If
+            SendText.Append(String.Format("<ArraySize>{0}</ArraySize>", Count + 1))
 
             Dim i As Integer
             ' The loop bound is inclusive, so it reads Count + 1 soft keys. That is six entries

@@ -238,26 +238,23 @@ Namespace Utility
 
             Try
 
-                ' This changes the caller's target: one filtering mode's data is set to Nothing
-                ' before building the XML. With address filtering on, the packet rules are dropped
-                ' and the serializer is used. Otherwise the address lists are dropped and the
-                ' packet XML is built by hand.
-                If target.IPFiltering.IsIPAddressFilteringEnable = True Then
+                Dim tmpTargetCopy As CDeviceNetworkSetting = target.Copy
+                If tmpTargetCopy.IPFiltering.IsIPAddressFilteringEnable = True Then
                     ''Rel-2.1 S
-                    target.IPFiltering.PacketFiltering = Nothing
-                    xmlString = CXmlSerializeUtility.GetSerializedXml(target.IPFiltering, GetType(CIPFiltering), MessageNamespace)
+                    tmpTargetCopy.IPFiltering.PacketFiltering = Nothing
+                    xmlString = CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.IPFiltering, GetType(CIPFiltering), MessageNamespace)
 
                 Else
-                    target.IPFiltering.Admission = Nothing
-                    target.IPFiltering.Rejection = Nothing
+                    tmpTargetCopy.IPFiltering.Admission = Nothing
+                    tmpTargetCopy.IPFiltering.Rejection = Nothing
 
-                    target.IPFiltering.IPv6Admission = Nothing
-                    target.IPFiltering.IPv6Rejection = Nothing
+                    tmpTargetCopy.IPFiltering.IPv6Admission = Nothing
+                    tmpTargetCopy.IPFiltering.IPv6Rejection = Nothing
                     ''Rel-2.1 E
 
 
                     'Array Size not getting serialize for IPv6Admission and IPv6Rejection
-                    xmlString = GetPacketFilteringData(target.IPFiltering)
+                    xmlString = GetPacketFilteringData(tmpTargetCopy.IPFiltering)
 
                 End If
 
@@ -275,7 +272,7 @@ Namespace Utility
                     ' GetPacketFilteringData writes its own. Example: three AddressRange elements
                     ' under Admission/AddressRangeList give a first child of
                     ' <ArraySize>3</ArraySize>.
-                    If target.IPFiltering.IsIPAddressFilteringEnable = True Then
+                    If tmpTargetCopy.IPFiltering.IsIPAddressFilteringEnable = True Then
 
                         ''Rel-2.1 S
                         arrayNodes = newXml1.SelectNodes("//Admission/AddressRangeList/AddressRange")

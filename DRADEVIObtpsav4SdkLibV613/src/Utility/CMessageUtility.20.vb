@@ -667,20 +667,19 @@ Namespace Utility
                                                                        ByVal MessageNamespace As String, _
                                                                        ByVal IsPkiMode As Boolean) As String
 
-            ' The CN clear below writes into the caller's target because no copy is taken, so CN
-            ' stays Nothing after the call.
             Try
 
                 '----------------------------------------------------------------------------------
                 'base objectは「CommonNameを除く：高」
                 'PKIモードの場合に出力される（それ以外の時はNothing）となってます
                 '----------------------------------------------------------------------------------
-                target.Smime.VerificationStrength.CN = Nothing
+                Dim tmpTargetCopy As DataObjectV613.Device.AdminSetting.CDeviceNetworkSetting = target.Copy
+                tmpTargetCopy.Smime.VerificationStrength.CN = Nothing
 
                 '------------------------
                 ' XML作成
                 '------------------------
-                Dim xmlRtn As String = CXmlSerializeUtility.GetSerializedXml(target.Smime, GetType(DataObjectV613.Device.AdminSetting.Network.CSmimeSetting), MessageNamespace)
+                Dim xmlRtn As String = CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.Smime, GetType(DataObjectV613.Device.AdminSetting.Network.CSmimeSetting), MessageNamespace)
 
                 '-------------------------------------
                 'Partsに完全なメッセージ本文を返す

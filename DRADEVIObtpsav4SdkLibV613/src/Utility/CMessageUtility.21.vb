@@ -99,11 +99,13 @@ Partial Public Class CMessageUtility
 
 					For loopcnt As Integer = correspondencePartAddressDictionary.Count - 1 To 0 Step -1
 						copied_target.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(correspondencePartAddressDictionary.Values(loopcnt))
+						targetOld.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(correspondencePartAddressDictionary.Values(loopcnt))
 					Next
 					correspondencePartAddressDictionary.Clear()
 
 					For loopcnt As Integer = protocolAssignDictionary.Count - 1 To 0 Step -1
 						copied_target.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(protocolAssignDictionary.Values(loopcnt))
+						targetOld.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(protocolAssignDictionary.Values(loopcnt))
 					Next
 					protocolAssignDictionary.Clear()
 				Else

@@ -66,14 +66,9 @@ Namespace Utility
                         Tsi.TsiConfiguration2.TsiList = New DataObjectV613.Device.AdminSetting.Permanent.Parameter.CTsiCollection()
                         For Each node As Xml.XmlNode In tmpNodes
                             TsiSetting = New DataObjectV613.Device.AdminSetting.Permanent.Parameter.CTsiSetting()
-                            ' The path starts with //, so it searches the whole document and not
-                            ' just this node. Ids2 picks the matching entry, so the counter must
-                            ' move in step with the loop.
-                            TsiSetting.Destination = node.SelectNodes("//Tsi/Destination/text()", nsmgr).Item(Ids2).Value
-                            TsiSetting.Index = node.SelectNodes("//Tsi/Index/text()", nsmgr).Item(Ids2).Value
-                            ' XmlNodeList.Item returns Nothing past the end, so a missing TsiInfo
-                            ' leaves the field unset instead of throwing.
-                            foundNode = node.SelectNodes("//Tsi/TsiInfo/text()", nsmgr).Item(Ids2)
+                            TsiSetting.Destination = node.SelectSingleNode("Destination", nsmgr).InnerText
+                            TsiSetting.Index = node.SelectSingleNode("Index", nsmgr).InnerText
+                            foundNode = node.SelectSingleNode("TsiInfo/text()", nsmgr)
                             If foundNode IsNot Nothing Then
                                 TsiSetting.TsiInfo = foundNode.Value
                             End If
@@ -100,11 +95,9 @@ Namespace Utility
                     Tsi.TsiList = New DataObjectV613.Device.AdminSetting.Permanent.Parameter.CTsiCollection()
                     For Each node As Xml.XmlNode In tmpNodes
                         TsiSetting = New DataObjectV613.Device.AdminSetting.Permanent.Parameter.CTsiSetting()
-                        ' As in the block above, // searches the whole document, and Ids selects
-                        ' the n-th Tsi found there.
-                        TsiSetting.Destination = node.SelectNodes("//Tsi/Destination/text()", nsmgr).Item(Ids).Value
-                        TsiSetting.Index = node.SelectNodes("//Tsi/Index/text()", nsmgr).Item(Ids).Value
-                        foundNode = node.SelectNodes("//Tsi/TsiInfo/text()", nsmgr).Item(Ids)
+                        TsiSetting.Destination = node.SelectSingleNode("Destination", nsmgr).InnerText
+                        TsiSetting.Index = node.SelectSingleNode("Index", nsmgr).InnerText
+                        foundNode = node.SelectSingleNode("TsiInfo/text()", nsmgr)
                         If foundNode IsNot Nothing Then
                             TsiSetting.TsiInfo = foundNode.Value
                         End If
@@ -206,7 +199,7 @@ Namespace Utility
                 FileListStamp.RegistFileStampList.Clear()
                 For Each StampListNode As Xml.XmlNode In StampNodeList
                     ' Nodeの内容を取得(Nodeを取得した段階ではまだ値とってきているわけではない??)
-                    stampNode = StampListNode.SelectNodes("//Stamp").Item(StampInfoNoList)
+                    stampNode = StampListNode
                     StampInfo = New DataObjectV613.Device.AdminSetting.Permanent.Parameter.CRegistFileStamp()
                     Dim serializer As System.Xml.Serialization.XmlSerializer = New System.Xml.Serialization.XmlSerializer(GetType(DataObjectV613.Device.AdminSetting.Permanent.Parameter.CRegistFileStamp))
                     Dim retObj As Object = serializer.Deserialize(New StringReader(stampNode.OuterXml))
