@@ -72,11 +72,9 @@ Namespace Utility
             Tsi.TsiConfiguration2.TsiList = New DataObjectV62.Device.AdminSetting.Permanent.Parameter.CTsiCollection
             For Each tmpTsiNode As XmlNode In xmlNodeList2
               Dim TsiSetting As New DataObjectV62.Device.AdminSetting.Permanent.Parameter.CTsiSetting
-              ' A path starting with "//" searches the whole document, not just tmpTsiNode, so
-              ' Item(Cnt2) picks the Cnt2-th match in document order.
-              TsiSetting.Destination = tmpTsiNode.SelectNodes("//Tsi/Destination/text()", xmlNsMgr).Item(Cnt2).Value
-              TsiSetting.Index = tmpTsiNode.SelectNodes("//Tsi/Index/text()", xmlNsMgr).Item(Cnt2).Value
-              xmlNode = tmpTsiNode.SelectNodes("//Tsi/TsiInfo/text()", xmlNsMgr).Item(Cnt2)
+              TsiSetting.Destination = tmpTsiNode.SelectSingleNode("Destination", xmlNsMgr).InnerText
+              TsiSetting.Index = tmpTsiNode.SelectSingleNode("Index", xmlNsMgr).InnerText
+              xmlNode = tmpTsiNode.SelectSingleNode("TsiInfo/text()", xmlNsMgr)
               If xmlNode Is Nothing = False Then
                 TsiSetting.TsiInfo = xmlNode.Value
               End If
@@ -100,9 +98,9 @@ Namespace Utility
           Tsi.TsiList = New DataObjectV62.Device.AdminSetting.Permanent.Parameter.CTsiCollection
           For Each tmpTsiNode As XmlNode In xmlNodeList
             Dim TsiSetting As New DataObjectV62.Device.AdminSetting.Permanent.Parameter.CTsiSetting
-            TsiSetting.Destination = tmpTsiNode.SelectNodes("//Tsi/Destination/text()", xmlNsMgr).Item(Cnt).Value
-            TsiSetting.Index = tmpTsiNode.SelectNodes("//Tsi/Index/text()", xmlNsMgr).Item(Cnt).Value
-            xmlNode = tmpTsiNode.SelectNodes("//Tsi/TsiInfo/text()", xmlNsMgr).Item(Cnt)
+            TsiSetting.Destination = tmpTsiNode.SelectSingleNode("Destination", xmlNsMgr).InnerText
+            TsiSetting.Index = tmpTsiNode.SelectSingleNode("Index", xmlNsMgr).InnerText
+            xmlNode = tmpTsiNode.SelectSingleNode("TsiInfo/text()", xmlNsMgr)
             If xmlNode Is Nothing = False Then
               TsiSetting.TsiInfo = xmlNode.Value
             End If
@@ -196,9 +194,7 @@ Namespace Utility
 
         For Each xmlItemNode As XmlNode In xmlNodeList
 
-          ' This is the Cnt-th Stamp in the whole document. It is the loop's own node only while
-          ' every Stamp sits under StampList.
-          xmlNode = xmlItemNode.SelectNodes("//Stamp").Item(Cnt)
+          xmlNode = xmlItemNode
           RegistFileStamp = New DataObjectV62.Device.AdminSetting.Permanent.Parameter.CRegistFileStamp
 
           Dim oXS As New XmlSerializer(GetType(DataObjectV62.Device.AdminSetting.Permanent.Parameter.CRegistFileStamp))

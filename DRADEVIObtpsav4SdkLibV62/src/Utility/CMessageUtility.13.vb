@@ -163,14 +163,14 @@ Namespace Utility
                                     target.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                                 End If
 
-                                target.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                                target.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                             End If
                         End If
                     Case "Fax"
                         '送信
                         target.SendConfiguration.AddressInfo.FaxMode = abbr.SendConfiguration.AddressInfo.FaxMode
                         'Common
-                        target.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                        target.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         ' When the line is chosen automatically, the explicit CommLine value is
                         ' removed so it is not sent.
                         If target.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo Then
@@ -212,7 +212,7 @@ Namespace Utility
                                 target.FaxConfiguration.NetworkFaxMode = abbr.FaxConfiguration.NetworkFaxMode.Copy()
                             End If
                             If abbr.FaxConfiguration.FaxCommonMode IsNot Nothing Then
-                                target.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                                target.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                             End If
                         End If
                 End Select

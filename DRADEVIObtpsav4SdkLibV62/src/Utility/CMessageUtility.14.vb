@@ -68,12 +68,12 @@ Namespace Utility
                             End If
                             ' FaxCommonMode is restored here only when an IfaxMode exists. Without
                             ' one it stays Nothing for an Ifax destination.
-                            pgi.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                            pgi.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
 
                         End If
                     Case "Fax"
                         pgi.SendConfiguration.AddressInfo.FaxMode = pg.SendConfiguration.AddressInfo.FaxMode
-                        pgi.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                        pgi.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                     Case "Ftp"
                         pgi.SendConfiguration.AddressInfo.FtpServerMode = pg.SendConfiguration.AddressInfo.FtpServerMode
                     Case "WebDav"
@@ -92,7 +92,7 @@ Namespace Utility
                             pgi.FaxConfiguration.NetworkFaxMode = pg.FaxConfiguration.NetworkFaxMode.Copy()
                         End If
                         If pg.FaxConfiguration IsNot Nothing AndAlso pg.FaxConfiguration.FaxCommonMode IsNot Nothing Then
-                            pgi.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                            pgi.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                         End If
                     Case "Abbr"
                         pgi.SendConfiguration.AddressInfo.AbbrNo = pg.SendConfiguration.AddressInfo.AbbrNo

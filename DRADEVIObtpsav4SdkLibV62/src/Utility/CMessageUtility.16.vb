@@ -220,9 +220,8 @@ Partial Public Class CMessageUtility
                 ' Scan tag. The XML declaration and any attributes on the serialized root are not
                 ' carried over.
                 retXml = "<Scan>" + paramXML.SelectSingleNode("//Scan").InnerXml + "</Scan>"
-                ' This replaces every "Setting" in the whole string, in element names and in text
-                ' alike. For example, ContentSettingList becomes ContentInfoList.
-                retXml = retXml.Replace("Setting", "Info")
+                ' "Setting" becomes "Info" inside the tags only; text values stay as they are.
+                retXml = System.Text.RegularExpressions.Regex.Replace(retXml, "<[^>]*>", Function(m) m.Value.Replace("Setting", "Info"))
             Else
                 ' An empty string means neither ScanDefault nor any entry list differed from
                 ' oldScan.

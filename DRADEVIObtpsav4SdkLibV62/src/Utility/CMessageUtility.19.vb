@@ -154,13 +154,12 @@ Namespace Utility
             Dim Document As System.Xml.XmlDocument = New System.Xml.XmlDocument
             Try
 
-                ' This changes target itself, not a copy. Whenever the box is disabled, the
-                ' caller's object keeps BoxDesignationNumber cleared after the call.
-                If target.MailReceive.MailReceivePrint.CompulsionBox.IsEnable = False Then
-                    target.MailReceive.MailReceivePrint.CompulsionBox.BoxDesignationNumber = Nothing
+                Dim tmpTargetCopy As DataObjectV62.Device.AdminSetting.CDeviceNetworkSetting = target.Copy
+                If tmpTargetCopy.MailReceive.MailReceivePrint.CompulsionBox.IsEnable = False Then
+                    tmpTargetCopy.MailReceive.MailReceivePrint.CompulsionBox.BoxDesignationNumber = Nothing
                 End If
 
-                Dim serializedXml As String = CXmlSerializeUtility.GetSerializedXml(target.MailReceive, GetType(DataObjectV62.Device.AdminSetting.Network.CMailReceive), MessageNamespace)
+                Dim serializedXml As String = CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.MailReceive, GetType(DataObjectV62.Device.AdminSetting.Network.CMailReceive), MessageNamespace)
 
                 Document.LoadXml(serializedXml)
 
@@ -587,10 +586,9 @@ Namespace Utility
         Public Shared Function GetDeviceNetworkSetting_Smime(ByVal target As DataObjectV62.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String, ByVal IsPkiMode As Boolean) As String
 
             Try
-                ' This clears CN on the caller's target directly, so the caller's object no longer
-                ' holds that value after the call.
-                target.Smime.VerificationStrength.CN = Nothing
-                Dim serializedXml As String = CXmlSerializeUtility.GetSerializedXml(target.Smime, GetType(DataObjectV62.Device.AdminSetting.Network.CSmimeSetting), MessageNamespace)
+                Dim tmpTargetCopy As DataObjectV62.Device.AdminSetting.CDeviceNetworkSetting = target.Copy
+                tmpTargetCopy.Smime.VerificationStrength.CN = Nothing
+                Dim serializedXml As String = CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.Smime, GetType(DataObjectV62.Device.AdminSetting.Network.CSmimeSetting), MessageNamespace)
 
                 Return serializedXml
             Catch ex As Exception

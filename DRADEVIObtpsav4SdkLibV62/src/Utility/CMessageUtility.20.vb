@@ -128,11 +128,13 @@ Partial Public Class CMessageUtility
 
                     For i2 = (pfsDeleteList.Count - 1) To 0 Step -1
                         targetCopy.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(pfsDeleteList.Values(i2))
+                        targetOld.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(pfsDeleteList.Values(i2))
                     Next
                     pfsDeleteList.Clear()
 
                     For i3 = (protocolDeleteList.Count - 1) To 0 Step -1
                         targetCopy.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(protocolDeleteList.Values(i3))
+                        targetOld.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(protocolDeleteList.Values(i3))
                     Next
                     protocolDeleteList.Clear()
                 Else

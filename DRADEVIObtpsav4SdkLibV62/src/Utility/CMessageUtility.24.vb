@@ -301,6 +301,7 @@ Namespace Utility
             Dim strValue As String
             ' A value of another registry type, such as DWORD, comes back as its decimal text.
             strValue = Convert.ToString(regParentKey.GetValue(DEBUG_KEY_NAME))
+            regParentKey.Close()
             Return strValue
         End Function
 
@@ -319,6 +320,7 @@ Namespace Utility
 
             Dim strValue As String
             strValue = Convert.ToString(regParentKey.GetValue(RETRY_KEY_NAME))
+            regParentKey.Close()
             Return strValue
         End Function
 
@@ -337,6 +339,7 @@ Namespace Utility
 
             Dim strValue As String
             strValue = Convert.ToString(regParentKey.GetValue(DELAY_KEY_NAME))
+            regParentKey.Close()
             Return strValue
         End Function
 
@@ -355,6 +358,7 @@ Namespace Utility
 
             Dim strValue As String
             strValue = Convert.ToString(regParentKey.GetValue(FILE_WRITE_KEY_NAME))
+            regParentKey.Close()
             Return strValue
         End Function
 
