@@ -70,14 +70,11 @@ Namespace Utility
 
                         For Each tempTsi As XmlNode In list
                             oTsiSetting = New DRADEVIO.bt.psa.v4.DataObjectV65.Device.AdminSetting.Permanent.Parameter.CTsiSetting
-                            ' A path starting with // searches the whole document, not just
-                            ' tempTsi. So TsiCount2 picks the nth match in document order, and it
-                            ' must advance exactly once per pass of this loop.
-                            oTsiSetting.Destination = tempTsi.SelectNodes("//Tsi/Destination/text()", m).Item(TsiCount2).Value
-                            oTsiSetting.Index = tempTsi.SelectNodes("//Tsi/Index/text()", m).Item(TsiCount2).Value
+                            oTsiSetting.Destination = tempTsi.SelectSingleNode("Destination", m).InnerText
+                            oTsiSetting.Index = tempTsi.SelectSingleNode("Index", m).InnerText
 
                             '無い場合もあるため、Null チェック
-                            node = tempTsi.SelectNodes("//Tsi/TsiInfo/text()", m).Item(TsiCount2)
+                            node = tempTsi.SelectSingleNode("TsiInfo/text()", m)
                             If Not node Is Nothing Then
                                 oTsiSetting.TsiInfo = node.Value
                             End If
@@ -105,13 +102,11 @@ Namespace Utility
 
                     For Each tempTsi As XmlNode In list
                         oTsiSetting = New DRADEVIO.bt.psa.v4.DataObjectV65.Device.AdminSetting.Permanent.Parameter.CTsiSetting
-                        ' This uses the same whole-document search, indexed by TsiCount. That
-                        ' counter is kept apart from TsiCount2 and starts at zero.
-                        oTsiSetting.Destination = tempTsi.SelectNodes("//Tsi/Destination/text()", m).Item(TsiCount).Value
-                        oTsiSetting.Index = tempTsi.SelectNodes("//Tsi/Index/text()", m).Item(TsiCount).Value
+                        oTsiSetting.Destination = tempTsi.SelectSingleNode("Destination", m).InnerText
+                        oTsiSetting.Index = tempTsi.SelectSingleNode("Index", m).InnerText
 
                         '無い場合もあるため、Null チェック
-                        node = tempTsi.SelectNodes("//Tsi/TsiInfo/text()", m).Item(TsiCount)
+                        node = tempTsi.SelectSingleNode("TsiInfo/text()", m)
                         If Not node Is Nothing Then
                             oTsiSetting.TsiInfo = node.Value
                         End If
@@ -214,9 +209,7 @@ Namespace Utility
                 ' leaves only the stamps read before the failure.
                 FileListStamp.RegistFileStampList.Clear()
                 For Each tempNode As XmlNode In list
-                    ' //Stamp searches the whole document, so the i-th Stamp in document order is
-                    ' used rather than tempNode itself. i must advance once per pass.
-                    node = tempNode.SelectNodes("//Stamp").Item(i)
+                    node = tempNode
                     oRegistFileStamp = New DRADEVIO.bt.psa.v4.DataObjectV65.Device.AdminSetting.Permanent.Parameter.CRegistFileStamp
                     serializer = New System.Xml.Serialization.XmlSerializer(GetType(DRADEVIO.bt.psa.v4.DataObjectV65.Device.AdminSetting.Permanent.Parameter.CRegistFileStamp))
                     FileStampObject = serializer.Deserialize(New StringReader(node.OuterXml))

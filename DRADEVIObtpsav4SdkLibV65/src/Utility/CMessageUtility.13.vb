@@ -207,12 +207,12 @@ Namespace Utility
                                 If target.FaxConfiguration.IfaxMode.Capability IsNot Nothing Then
                                     target.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                                 End If
-                                target.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                                target.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                             End If
                         End If
                     Case "Fax"
                         target.SendConfiguration.AddressInfo.FaxMode = abbr.SendConfiguration.AddressInfo.FaxMode
-                        target.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                        target.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         ' When IsAutoInfo is True, the explicit CommLine value is left out of the
                         ' message.
                         If target.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo = True Then
@@ -248,7 +248,7 @@ Namespace Utility
                                 target.FaxConfiguration.NetworkFaxMode = abbr.FaxConfiguration.NetworkFaxMode.Copy()
                             End If
                             If abbr.FaxConfiguration.FaxCommonMode IsNot Nothing Then
-                                target.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                                target.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                             End If
                         End If
                 End Select

@@ -76,11 +76,11 @@ Namespace Utility
                             End If
                             '[iFAX廃止対応]
                             'iFAXの場合にFaxCommonModeを取得するように変更
-                            pgClone.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                            pgClone.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                         End If
                     Case "Fax"
                         pgClone.SendConfiguration.AddressInfo.FaxMode = pg.SendConfiguration.AddressInfo.FaxMode
-                        pgClone.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                        pgClone.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                     Case "Ftp"
                         pgClone.SendConfiguration.AddressInfo.FtpServerMode = pg.SendConfiguration.AddressInfo.FtpServerMode
                     Case "WebDav"
@@ -102,7 +102,7 @@ Namespace Utility
                         End If
 
                         If Not pg.FaxConfiguration Is Nothing AndAlso Not pg.FaxConfiguration.FaxCommonMode Is Nothing Then
-                            pgClone.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                            pgClone.FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                         End If
                     Case "Abbr"
                         pgClone.SendConfiguration.AddressInfo.AbbrNo = pg.SendConfiguration.AddressInfo.AbbrNo

@@ -232,9 +232,8 @@ Namespace Utility
                     ' Only the inner XML of the first Scan element is kept, so any attributes on
                     ' it, namespace declarations included, are dropped.
                     strMessage = "<Scan>" + doc.SelectSingleNode("//Scan").InnerXml + "</Scan>"
-                    ' Every "Setting" in the text is replaced, in element names and values alike,
-                    ' so "PrefixSettingList" becomes "PrefixInfoList".
-                    strMessage = strMessage.Replace("Setting", "Info")
+                    ' "Setting" becomes "Info" inside the tags only; text values stay as they are.
+                    strMessage = System.Text.RegularExpressions.Regex.Replace(strMessage, "<[^>]*>", Function(m) m.Value.Replace("Setting", "Info"))
                 Else
                     strMessage = ""
                 End If

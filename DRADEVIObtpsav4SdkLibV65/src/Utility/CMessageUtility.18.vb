@@ -127,15 +127,14 @@ Namespace Utility
             Dim element As XmlElement
 
             Try
-                ' This clears the number on the caller's own object, not on a copy, so it stays
-                ' cleared after the call. The box number is sent only when the compulsion box is
-                ' enabled.
-                If target.MailReceive.MailReceivePrint.CompulsionBox.IsEnable Then
+                ' The box number is sent only when the compulsion box is enabled.
+                Dim tmpTargetCopy As Device.AdminSetting.CDeviceNetworkSetting = target.Copy
+                If tmpTargetCopy.MailReceive.MailReceivePrint.CompulsionBox.IsEnable Then
                 Else
-                    target.MailReceive.MailReceivePrint.CompulsionBox.BoxDesignationNumber = Nothing
+                    tmpTargetCopy.MailReceive.MailReceivePrint.CompulsionBox.BoxDesignationNumber = Nothing
                 End If
 
-                Dim xml As String = CXmlSerializeUtility.GetSerializedXml(target.MailReceive, GetType(Device.AdminSetting.Network.CMailReceive), MessageNamespace)
+                Dim xml As String = CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.MailReceive, GetType(Device.AdminSetting.Network.CMailReceive), MessageNamespace)
                 xmlDoc.LoadXml(xml)
                 nsMgr = New XmlNamespaceManager(xmlDoc.NameTable)
                 nsMgr.AddNamespace("m", MessageNamespace)
@@ -357,11 +356,10 @@ Namespace Utility
         Public Shared Function GetDeviceNetworkSetting_Smime(ByVal target As Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String, ByVal IsPkiMode As Boolean) As String
             ' SMIME検証強度　モードがPKIの場合とそうでないのであればこりゃスマートじゃないかも・・・
             Try
-                ' CN is always cleared, and on the caller's own object, so it is never sent by
-                ' this method and stays cleared afterward.
-                target.Smime.VerificationStrength.CN = Nothing
+                Dim tmpTargetCopy As Device.AdminSetting.CDeviceNetworkSetting = target.Copy
+                tmpTargetCopy.Smime.VerificationStrength.CN = Nothing
 
-                Dim xml As String = CXmlSerializeUtility.GetSerializedXml(target.Smime, GetType(Device.AdminSetting.Network.CSmimeSetting), MessageNamespace)
+                Dim xml As String = CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.Smime, GetType(Device.AdminSetting.Network.CSmimeSetting), MessageNamespace)
                 Return xml
             Catch ex As Exception
                 Return Nothing

@@ -143,11 +143,13 @@ Namespace Utility
 
                         For i = listCorrespondencePartAddressNo.Count - 1 To 0 Step -1
                             newTarget.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(listCorrespondencePartAddressNo.Values(i))
+                            targetOld.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(listCorrespondencePartAddressNo.Values(i))
                         Next
                         listCorrespondencePartAddressNo.Clear()
 
                         For i = listProtocolAssignNo.Count - 1 To 0 Step -1
                             newTarget.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(listProtocolAssignNo.Values(i))
+                            targetOld.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(listProtocolAssignNo.Values(i))
                         Next
                         listProtocolAssignNo.Clear()
 

@@ -270,7 +270,6 @@ Namespace Utility
             Message.Append(String.Format("<ZoomDisplay>{0}</ZoomDisplay>", ToSafeHtml(PanelPermanentSetting.SoftKeySetting.ZoomDisplay)))
             Message.Append(String.Format("<SlideMenuTheme>{0}</SlideMenuTheme>", ToSafeHtml(PanelPermanentSetting.SoftKeySetting.SlideMenuTheme)))
             Message.Append(String.Format("<SoftkeyList>"))
-            Message.Append(String.Format("<ArraySize>{0}</ArraySize>", 5))
             ' Double.Equals compares exactly. Only a PanelSize equal to the literal 10.1 selects
             ' 5; every other value selects 4, including one that only rounds to 10.1.
             If PanelSize.Equals(10.1) = True Then
@@ -278,6 +277,7 @@ Namespace Utility
             Else
                 Number = 4
             End If
+            Message.Append(String.Format("<ArraySize>{0}</ArraySize>", Number + 1))
 
             ' The bound is inclusive. Number = 5 reads SoftkeyList(0) through SoftkeyList(5),
             ' which is six entries, and Number = 4 reads five entries. SoftkeyList must hold at
