@@ -221,13 +221,13 @@ Namespace Utility
                                     ' Capability object is present.
                                     target.FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                                 End If
-                                target.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                                target.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                             End If
                         End If
 
                     Case "Fax"             'Fax
                         target.SendConfiguration.AddressInfo.FaxMode = abbr.SendConfiguration.AddressInfo.FaxMode
-                        target.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                        target.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         ' When IsAutoInfo is set, the explicit CommLine value is left out of the
                         ' message.
                         If target.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo Then
@@ -267,7 +267,7 @@ Namespace Utility
                                 target.FaxConfiguration.NetworkFaxMode = abbr.FaxConfiguration.NetworkFaxMode.Copy()
                             End If
                             If abbr.FaxConfiguration.FaxCommonMode IsNot Nothing Then
-                                target.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode
+                                target.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                             End If
                         End If
 

@@ -94,12 +94,12 @@ Partial Public Class CMessageUtility
                             .FaxConfiguration.IfaxMode.Capability.IsIfaxCapability = True
                         End If
 
-                        .FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                        .FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                     End If
                 ElseIf sendMode = "Fax" Then
 
                     .SendConfiguration.AddressInfo.FaxMode = pg.SendConfiguration.AddressInfo.FaxMode
-                    .FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                    .FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                 ElseIf sendMode = "Ftp" Then
                     .SendConfiguration.AddressInfo.FtpServerMode = pg.SendConfiguration.AddressInfo.FtpServerMode
                 ElseIf sendMode = "WebDav" Then
@@ -124,7 +124,7 @@ Partial Public Class CMessageUtility
                     End If
                     If (Not pg.FaxConfiguration Is Nothing) AndAlso _
                         (Not pg.FaxConfiguration.FaxCommonMode Is Nothing) Then
-                        .FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode
+                        .FaxConfiguration.FaxCommonMode = pg.FaxConfiguration.FaxCommonMode.Copy()
                     End If
                 ElseIf sendMode = "Abbr" Then
 

@@ -292,9 +292,8 @@ Namespace Utility
                     ' <Scan>, so attributes and namespace declarations on the serialized root are
                     ' dropped.
                     strSignificanceScanSettingMessage = "<Scan>" + xmlSigDoc.SelectSingleNode("//Scan").InnerXml + "</Scan>"
-                    ' This is a plain text replace over the whole fragment, element names and
-                    ' values alike. For example, a value containing "Setting" also becomes "Info".
-                    strSignificanceScanSettingMessage = strSignificanceScanSettingMessage.Replace("Setting", "Info")
+                    ' "Setting" becomes "Info" inside the tags only; text values stay as they are.
+                    strSignificanceScanSettingMessage = System.Text.RegularExpressions.Regex.Replace(strSignificanceScanSettingMessage, "<[^>]*>", Function(m) m.Value.Replace("Setting", "Info"))
                 Else
                     strSignificanceScanSettingMessage = ""
                 End If

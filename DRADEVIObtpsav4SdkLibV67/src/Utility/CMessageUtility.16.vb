@@ -313,9 +313,6 @@ Namespace Utility
 
             '<SoftKeyList> 部分
             sbMessage.Append("<SoftkeyList>")
-            ' The declared size is the constant 5, set independently of cnt and of the list's
-            ' length.
-            sbMessage.Append(String.Format("<ArraySize>{0}</ArraySize>", 5))
             ' This is an exact Double comparison. Only a panel size equal to the literal 10.1
             ' selects the larger count. Any other size, such as 7.0 or a computed value that is
             ' close to 10.1, takes the count of 4.
@@ -324,6 +321,7 @@ Namespace Utility
             Else
                 cnt = 4
             End If
+            sbMessage.Append(String.Format("<ArraySize>{0}</ArraySize>", cnt + 1))
             ' The To bound is inclusive, so this reads items 0 through cnt: six soft keys when cnt
             ' is 5 and five when it is 4. SoftkeyList must hold at least cnt + 1 items, or the
             ' indexer fails before anything is returned.

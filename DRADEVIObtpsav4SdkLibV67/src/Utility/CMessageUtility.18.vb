@@ -142,13 +142,12 @@ Namespace Utility
 
             Try
                 '強制ボックスが無効の時は、強制ボックスID（ボックス指定No.）に空文字を設定する
-                If target.MailReceive.MailReceivePrint.CompulsionBox.IsEnable = False Then
-                    ' This changes the caller's object, not a copy, so the cleared box number
-                    ' stays cleared after the call returns.
-                    target.MailReceive.MailReceivePrint.CompulsionBox.BoxDesignationNumber = Nothing
+                Dim tmpTargetCopy As DRADEVIO.bt.psa.v4.DataObjectV67.Device.AdminSetting.CDeviceNetworkSetting = target.Copy
+                If tmpTargetCopy.MailReceive.MailReceivePrint.CompulsionBox.IsEnable = False Then
+                    tmpTargetCopy.MailReceive.MailReceivePrint.CompulsionBox.BoxDesignationNumber = Nothing
                 End If
 
-                Dim xmldata As String = CSerialize.GetSerializedXml(target.MailReceive, GetType(DRADEVIO.bt.psa.v4.DataObjectV67.Device.AdminSetting.Network.CMailReceive), MessageNamespace)
+                Dim xmldata As String = CSerialize.GetSerializedXml(tmpTargetCopy.MailReceive, GetType(DRADEVIO.bt.psa.v4.DataObjectV67.Device.AdminSetting.Network.CMailReceive), MessageNamespace)
                 doc1.LoadXml(xmldata)
                 nsmgr = New System.Xml.XmlNamespaceManager(doc1.NameTable)
                 nsmgr.AddNamespace("m", MessageNamespace)
@@ -456,10 +455,9 @@ Namespace Utility
                     ByVal IsPkiMode As Boolean _
                 ) As String
             Try
-                ' This clears CN on the caller's own Smime object, not a copy, so the change
-                ' outlives the call.
-                target.Smime.VerificationStrength.CN = Nothing
-                Dim xmldata As String = CSerialize.GetSerializedXml(target.Smime, GetType(DRADEVIO.bt.psa.v4.DataObjectV67.Device.AdminSetting.Network.CSmimeSetting), MessageNamespace)
+                Dim tmpTargetCopy As DRADEVIO.bt.psa.v4.DataObjectV67.Device.AdminSetting.CDeviceNetworkSetting = target.Copy
+                tmpTargetCopy.Smime.VerificationStrength.CN = Nothing
+                Dim xmldata As String = CSerialize.GetSerializedXml(tmpTargetCopy.Smime, GetType(DRADEVIO.bt.psa.v4.DataObjectV67.Device.AdminSetting.Network.CSmimeSetting), MessageNamespace)
 
                 Return xmldata
             Catch ex As Exception

@@ -130,11 +130,13 @@ Partial Public Class CMessageUtility
 
                     For i As Integer = cntPeer.Count - 1 To 0 Step -1
                         targetCopy.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(cntPeer.Values(i))
+                        targetOld.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.RemoveAt(cntPeer.Values(i))
                     Next
                     cntPeer.Clear()
 
                     For i As Integer = cntProtocol.Count - 1 To 0 Step -1
                         targetCopy.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(cntProtocol.Values(i))
+                        targetOld.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(cntProtocol.Values(i))
                     Next
                     cntProtocol.Clear()
                 Else

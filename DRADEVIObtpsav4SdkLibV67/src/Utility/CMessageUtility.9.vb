@@ -74,16 +74,12 @@ Namespace Utility
 
                         For Each tsiNode As XmlNode In listTsi
                             Dim TsiSetting As New DataObjectV67.Device.AdminSetting.Permanent.Parameter.CTsiSetting
-                            ' The leading // starts the search at the document root, not at
-                            ' tsiNode. Item(j) therefore picks the j-th Destination among all Tsi
-                            ' elements in document order, so j must advance once per node for
-                            ' values to line up with the node being read.
-                            TsiSetting.Destination = tsiNode.SelectNodes("//Tsi/Destination/text()", ns).Item(j).Value
-                            TsiSetting.Index = tsiNode.SelectNodes("//Tsi/Index/text()", ns).Item(j).Value
+                            TsiSetting.Destination = tsiNode.SelectSingleNode("Destination", ns).InnerText
+                            TsiSetting.Index = tsiNode.SelectSingleNode("Index", ns).InnerText
 
                             ' TsiInfo is optional; when the element is absent the field is left
                             ' unset.
-                            macNode = tsiNode.SelectNodes("//Tsi/TsiInfo/text()", ns).Item(j)
+                            macNode = tsiNode.SelectSingleNode("TsiInfo/text()", ns)
                             If macNode IsNot Nothing Then
                                 TsiSetting.TsiInfo = macNode.Value
                             End If
@@ -110,13 +106,10 @@ Namespace Utility
 
                     For Each tsiNode As XmlNode In listTsiNode
                         Dim TsiSetting As New DataObjectV67.Device.AdminSetting.Permanent.Parameter.CTsiSetting
-                        ' As above, //Tsi searches the whole document. Item(i) is the i-th match
-                        ' across every Tsi element in document order, and i counts the nodes of
-                        ' this loop.
-                        TsiSetting.Destination = tsiNode.SelectNodes("//Tsi/Destination/text()", ns).Item(i).Value
-                        TsiSetting.Index = tsiNode.SelectNodes("//Tsi/Index/text()", ns).Item(i).Value
+                        TsiSetting.Destination = tsiNode.SelectSingleNode("Destination", ns).InnerText
+                        TsiSetting.Index = tsiNode.SelectSingleNode("Index", ns).InnerText
 
-                        macNode = tsiNode.SelectNodes("//Tsi/TsiInfo/text()", ns).Item(i)
+                        macNode = tsiNode.SelectSingleNode("TsiInfo/text()", ns)
                         If macNode IsNot Nothing Then
                             TsiSetting.TsiInfo = macNode.Value
                         End If
@@ -242,10 +235,7 @@ Namespace Utility
                 ' and the Catch returns False.
                 FileListStamp.RegistFileStampList.Clear()
                 For Each node As XmlNode In listNodes
-                    ' //Stamp searches the whole document rather than inside node, so Item(i) is
-                    ' the i-th Stamp in document order. It is the same element as node only while
-                    ' every Stamp in the message sits directly under a StampList.
-                    macNode = node.SelectNodes("//Stamp").Item(i)
+                    macNode = node
                     Dim stampSetting As New DataObjectV67.Device.AdminSetting.Permanent.Parameter.CRegistFileStamp
                     Dim serial As New Serialization.XmlSerializer(GetType(DataObjectV67.Device.AdminSetting.Permanent.Parameter.CRegistFileStamp))
                     Dim resultObj As Object = serial.Deserialize(New IO.StringReader(macNode.OuterXml))
