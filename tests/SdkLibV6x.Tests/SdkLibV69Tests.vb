@@ -45,6 +45,14 @@ Public Class SdkLibV69Tests
     End Sub
 
     <Fact>
+    Public Sub LoadReadsEachTsiEntryFromItsOwnElements()
+        Dim controller As CLoadController = Load(DeviceInfo())
+
+        Assert.True(controller.LoadResult, controller.LastError.ToString())
+        Assert.Equal({"", "Box"}, controller.Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Tsi.TsiList.Cast(Of Device.AdminSetting.Permanent.Parameter.CTsiSetting)().Select(Function(t) t.Destination).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub WriteLeavesTheChangedEntryOnTheDevice()
         Dim info As CDeviceManagementInfo = DeviceInfo()
         Dim device As CDevice = Load(info).Device
