@@ -34,4 +34,35 @@ Public Class V72ConvertTests
         Assert.Equal("bob", v20Data.Authentication.UserCollection(1).AuthUserSetting.UserName)
     End Sub
 
+    <Fact>
+    Public Sub PublicUserPrintRightsFollowItsLimitsDownTheOlderFormats()
+        Dim opt As New CAppOption
+        Dim v72Data As V72.CDeviceData = V20toV72.CConvertDevice.DataDatatoV72(V23ConvertTests.NewV20Data(), opt, False)
+        Dim limit = v72Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit
+        limit.EnablePrint2 = "Off"
+        limit.EnablePrintSend2 = "Off"
+        limit.EnableCopy2 = "BlackOnly"
+        Dim v322User = V72toV322.CConvertDevice.DataDataToV322(v72Data, opt).Authentication.AuthSetting.PublicUserSetting
+        Dim v345User = V72toV345.CConvertDevice.DataDataToV345(v72Data, opt).Authentication.AuthSetting.PublicUserSetting
+        Dim v421User = V72toV421.CConvertDevice.DataDataToV421(v72Data, opt).Authentication.AuthSetting.PublicUserSetting
+        Assert.False(v322User.ColorPrint.IsPrint Or v345User.ColorPrint.IsPrint Or v421User.ColorPrint.IsPrint)
+        Assert.True(v322User.BwPrint.IsPrint And v345User.BwPrint.IsPrint And v421User.BwPrint.IsPrint)
+
+        limit.EnableCopy2 = "Off"
+        v322User = V72toV322.CConvertDevice.DataDataToV322(v72Data, opt).Authentication.AuthSetting.PublicUserSetting
+        v421User = V72toV421.CConvertDevice.DataDataToV421(v72Data, opt).Authentication.AuthSetting.PublicUserSetting
+        Assert.False(v322User.ColorPrint.IsPrint)
+        Assert.False(v421User.ColorPrint.IsPrint)
+    End Sub
+
+    <Fact>
+    Public Sub PublicUserKeepsItsOwnFunctionLimitsDownToV61()
+        Dim opt As New CAppOption
+        Dim v72Data As V72.CDeviceData = V20toV72.CConvertDevice.DataDatatoV72(V23ConvertTests.NewV20Data(), opt, False)
+        v72Data.Authentication.AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableScan = "True"
+        v72Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan = "False"
+        Dim v61User = V72toV61.CConvertDevice.DataDataToV61(v72Data, opt, False).Authentication.AuthSetting.PublicUserSetting
+        Assert.Equal("False", v61User.FunctionLimit.EnableScan)
+    End Sub
+
 End Class
