@@ -341,16 +341,16 @@ Public Class CAuthSetting
                 'PublicUserのColorSendはEnableScan2とEnableFaxSend2両方Off時のみ無効
                 With source.PublicUserSetting.FunctionLimit
                     ' This runs after BwPrint.IsPrint and ColorPrint.IsPrint were copied above, so
-                    ' those copied values are always replaced. "All" or "BlackOnly" in any of
-                    ' EnablePrint2, EnablePrintSend2 or EnableCopy2 turns both flags on.
+                    ' those copied values are always replaced. "All" in any of EnablePrint2,
+                    ' EnablePrintSend2 or EnableCopy2 turns both flags on, else "BlackOnly" BwPrint only.
                     If .EnablePrint2 = "All" OrElse .EnablePrintSend2 = "All" OrElse .EnableCopy2 = "All" Then
                         dest.PublicUserSetting.ColorPrint.IsPrint = True
                         dest.PublicUserSetting.BwPrint.IsPrint = True
                     ElseIf .EnablePrint2 = "BlackOnly" OrElse .EnablePrintSend2 = "BlackOnly" OrElse .EnableCopy2 = "BlackOnly" Then
-                        dest.PublicUserSetting.ColorPrint.IsPrint = True
+                        dest.PublicUserSetting.ColorPrint.IsPrint = False
                         dest.PublicUserSetting.BwPrint.IsPrint = True
                     Else
-                        dest.PublicUserSetting.ColorPrint.IsPrint = True
+                        dest.PublicUserSetting.ColorPrint.IsPrint = False
                         dest.PublicUserSetting.BwPrint.IsPrint = False
                     End If
                     ' IsSend is False only when EnableScan2 and EnableFaxSend2 are both "Off"; a
