@@ -46,6 +46,8 @@ Namespace SdkLibV69.ComSequence
                 Return True
 
             Catch ex As Exception
+                m_Fault = Nothing
+                Me.myLogger.XmlLog("GetNetworkSetting_RawPort_Error", ex.ToString())
                 Return False
             End Try
         End Function
@@ -76,6 +78,8 @@ Namespace SdkLibV69.ComSequence
                 Return True
 
             Catch ex As Exception
+                m_Fault = Nothing
+                Me.myLogger.XmlLog("GetNetworkSetting_Slp_Error", ex.ToString())
                 Return False
             End Try
         End Function
@@ -106,6 +110,8 @@ Namespace SdkLibV69.ComSequence
                 Return True
 
             Catch ex As Exception
+                m_Fault = Nothing
+                Me.myLogger.XmlLog("GetNetworkSetting_Smime_Error", ex.ToString())
                 Return False
             End Try
         End Function
@@ -136,6 +142,8 @@ Namespace SdkLibV69.ComSequence
                 Return True
 
             Catch ex As Exception
+                m_Fault = Nothing
+                Me.myLogger.XmlLog("GetNetworkSetting_Snmp_Error", ex.ToString())
                 Return False
             End Try
         End Function
@@ -203,6 +211,8 @@ Namespace SdkLibV69.ComSequence
                 Return True
 
             Catch ex As Exception
+                m_Fault = Nothing
+                Me.myLogger.XmlLog("GetNetworkSetting_TcpipGeneral_Error", ex.ToString())
                 Return False
             End Try
         End Function
@@ -233,6 +243,8 @@ Namespace SdkLibV69.ComSequence
                 Return True
 
             Catch ex As Exception
+                m_Fault = Nothing
+                Me.myLogger.XmlLog("GetNetworkSetting_TcpSocket_Error", ex.ToString())
                 Return False
             End Try
         End Function
@@ -268,6 +280,8 @@ Namespace SdkLibV69.ComSequence
 
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
+                Me.myLogger.XmlLog("GetNetworkSetting_SingleSignOnService_Error", ex.ToString())
                 Return False
             End Try
         End Function
@@ -303,6 +317,8 @@ Namespace SdkLibV69.ComSequence
 
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
+                Me.myLogger.XmlLog("GetNetworkSetting_AndroidPanel_Error", ex.ToString())
                 Return False
             End Try
         End Function
@@ -333,6 +349,8 @@ Namespace SdkLibV69.ComSequence
                 Return True
 
             Catch ex As Exception
+                m_Fault = Nothing
+                Me.myLogger.XmlLog("GetNetworkSetting_WebService_Error", ex.ToString())
                 Return False
             End Try
         End Function
@@ -363,6 +381,8 @@ Namespace SdkLibV69.ComSequence
                 Return True
 
             Catch ex As Exception
+                m_Fault = Nothing
+                Me.myLogger.XmlLog("GetNetworkSetting_WindowsNetwork_Error", ex.ToString())
                 Return False
             End Try
         End Function
