@@ -302,7 +302,7 @@ Namespace SdkLibV422.ComSequence
             Dim xmlBody As String =
                 String.Format("<AppReqConfirmConnect><OperatorInfo><UserType>Admin</UserType>" &
                               "<Password>{0}</Password></OperatorInfo></AppReqConfirmConnect>",
-                              Me.m_DeviceManagementInfo.AdminInfo.Password, 60)
+                              System.Security.SecurityElement.Escape(Me.m_DeviceManagementInfo.AdminInfo.Password), 60)
 
             wlanBegin = 0
             wlanEnd = 0
@@ -362,7 +362,7 @@ Namespace SdkLibV422.ComSequence
             Dim xmlBody As String =
                 String.Format("<AppReqDisconnect><OperatorInfo><AuthKey>{0}</AuthKey><UserType>Admin</UserType>" &
                               "<Password>{1}</Password></OperatorInfo></AppReqDisconnect>",
-                              Me.m_AuthKey, Me.m_DeviceManagementInfo.AdminInfo.Password)
+                              Me.m_AuthKey, System.Security.SecurityElement.Escape(Me.m_DeviceManagementInfo.AdminInfo.Password))
 
             wlanBegin = 0
             wlanEnd = 0

@@ -1065,7 +1065,7 @@ Partial Public MustInherit Class CSdkSequence
                                          "</OperatorInfo>" & _
                                          "<TimeOut>{1}</TimeOut>" & _
                                          "</AppReqLogin>", _
-                                         m_DeviceManagementInfo.AdminInfo.Password, _
+                                         System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password), _
                                          60)
         Dim num1 As Integer = 0
         Dim num2 As Integer = 0
