@@ -533,7 +533,7 @@ Partial Public MustInherit Class CSdkSequence
         Const bodyTemplate As String = "<AppReqConfirmConnect><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo></AppReqConfirmConnect>"
         Const timeOut As Integer = 60
 
-        Dim appReqSequence As String = String.Format(bodyTemplate, m_DeviceManagementInfo.AdminInfo.Password, timeOut)
+        Dim appReqSequence As String = String.Format(bodyTemplate, System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password), timeOut)
         Dim response As String
         Const executeType As Integer = 0
         Const entryNum As Integer = 0
@@ -568,7 +568,7 @@ Partial Public MustInherit Class CSdkSequence
 
         ' The body is built with the current auth key before the key is cleared. The key is
         ' therefore empty afterwards even when disconnect fails or throws.
-        Dim appReqSequence As String = String.Format(bodyTemplate, m_AuthKey, m_DeviceManagementInfo.AdminInfo.Password)
+        Dim appReqSequence As String = String.Format(bodyTemplate, m_AuthKey, System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password))
 
         Const executeType As Integer = 0
         Const entryNum As Integer = 0

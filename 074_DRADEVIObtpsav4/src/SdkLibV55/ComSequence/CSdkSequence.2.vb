@@ -189,7 +189,7 @@ Namespace SdkLibV55.ComSequence
                                                   "</OperatorInfo>" + _
                                                   "<TimeOut>{1}</TimeOut>" + _
                                                   "</AppReqLogin>", _
-                                                  m_DeviceManagementInfo.AdminInfo.Password, _
+                                                  System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password), _
                                                   60)
 
             Dim iHttpStatus As Integer = 0
