@@ -112,7 +112,7 @@ Namespace SdkLibV64s.ComSequence
             Const AuthConditionXml As String = "<AppReqConfirmConnect><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo></AppReqConfirmConnect>"
 
             ' The format has only one placeholder, so the extra argument is ignored.
-            Dim strRequest As String = String.Format(AuthConditionXml, m_DeviceManagementInfo.AdminInfo.Password, 60)
+            Dim strRequest As String = String.Format(AuthConditionXml, System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password), 60)
 
             Dim nRetryCount As Integer = 0
             Dim nExpectedPacketCount As Integer
