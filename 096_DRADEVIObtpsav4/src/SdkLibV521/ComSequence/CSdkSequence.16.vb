@@ -470,7 +470,7 @@ Namespace SdkLibV521.ComSequence
                 m_DeviceManagementInfo.OpenApiInfo.Port = m_Port
             End If
 
-            Dim appReqUrl As String = String.Format("<AppReqConfirmConnect><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo></AppReqConfirmConnect>", m_DeviceManagementInfo.AdminInfo.Password, 60)
+            Dim appReqUrl As String = String.Format("<AppReqConfirmConnect><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo></AppReqConfirmConnect>", System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password), 60)
             Dim doneOverwrite As Integer = 0
             Dim waitTime As Integer = 0
 
@@ -508,7 +508,7 @@ Namespace SdkLibV521.ComSequence
             ' The request text is formatted while m_AuthKey still holds the session key, so that
             ' key is sent. Clearing it just below means the local key is gone even when the device
             ' rejects the disconnect or the call throws.
-            Dim appReqUrl As String = String.Format("<AppReqDisconnect><OperatorInfo><AuthKey>{0}</AuthKey><UserType>Admin</UserType><Password>{1}</Password></OperatorInfo></AppReqDisconnect>", m_AuthKey, m_DeviceManagementInfo.AdminInfo.Password)
+            Dim appReqUrl As String = String.Format("<AppReqDisconnect><OperatorInfo><AuthKey>{0}</AuthKey><UserType>Admin</UserType><Password>{1}</Password></OperatorInfo></AppReqDisconnect>", m_AuthKey, System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password))
             Try
                 m_AuthKey = ""
                 Dim resUrl As String = m_Req.Request("AppReqDisconnect", doneOverwrite, waitTime, appReqUrl)

@@ -173,7 +173,7 @@ Namespace SdkLibV521.ComSequence
         Public Function Login() As Boolean
 
             ' The login timeout is fixed at 60 and is not taken from m_TimeOut.
-            Dim request As String = String.Format("<AppReqLogin><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo><TimeOut>{1}</TimeOut></AppReqLogin>", m_DeviceManagementInfo.AdminInfo.Password, 60)
+            Dim request As String = String.Format("<AppReqLogin><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo><TimeOut>{1}</TimeOut></AppReqLogin>", System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password), 60)
             Dim press = 0
             Dim repeat = 0
 
