@@ -592,7 +592,7 @@ Partial Public MustInherit Class CSdkSequence
         End If
         ' Create data for the request.
         Dim strData As String = String.Format("<AppReqConfirmConnect><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo></AppReqConfirmConnect>", _
-                                              m_DeviceManagementInfo.AdminInfo.Password, 60)
+                                              System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password), 60)
         Dim strRecvData As String
         Dim connectionId As Integer = 0
         ' Connect and disconnect pass a timeout of 0, while the other requests in this class use
@@ -627,7 +627,7 @@ Partial Public MustInherit Class CSdkSequence
 
     Protected Function DisConnect() As Boolean
         ' Create data for the request.
-        Dim strData As String = String.Format("<AppReqDisconnect><OperatorInfo><AuthKey>{0}</AuthKey><UserType>Admin</UserType><Password>{1}</Password></OperatorInfo></AppReqDisconnect>", m_AuthKey, m_DeviceManagementInfo.AdminInfo.Password)
+        Dim strData As String = String.Format("<AppReqDisconnect><OperatorInfo><AuthKey>{0}</AuthKey><UserType>Admin</UserType><Password>{1}</Password></OperatorInfo></AppReqDisconnect>", m_AuthKey, System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password))
         Dim strRecvData As String
         Dim connectionId As Integer = 0
         Const TimeOutInMilliseconds As Integer = 0

@@ -373,7 +373,7 @@ Namespace SdkLibV74.ComSequence
 
             ' Logs in as Admin with a session timeout of 60 sent to the device. Retry count and
             ' wait time are both passed as 0.
-            request = String.Format("<AppReqLogin><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo><TimeOut>{1}</TimeOut></AppReqLogin>", m_DeviceManagementInfo.AdminInfo.Password, 60)
+            request = String.Format("<AppReqLogin><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo><TimeOut>{1}</TimeOut></AppReqLogin>", System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password), 60)
             Dim requestretrycount As Integer = 0
             Dim waittime As Integer = 0
             Try
