@@ -595,7 +595,7 @@ Namespace SdkLibV53.ComSequence
                                          "<Password>{0}</Password>" + _
                                      "</OperatorInfo>" + _
                                    "</AppReqConfirmConnect>", _
-                                        m_DeviceManagementInfo.AdminInfo.Password, _
+                                        System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password), _
                                         60)
             Dim requestGroupID As Integer = 0
             Dim timeoutSec As Integer = 0
@@ -647,7 +647,7 @@ Namespace SdkLibV53.ComSequence
                                            "</OperatorInfo>" + _
                                        "</AppReqDisconnect>", _
                                            m_AuthKey, _
-                                           m_DeviceManagementInfo.AdminInfo.Password)
+                                           System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password))
 
             Dim requestGroupID As Integer = 0
             Dim timeoutSec As Integer = 0

@@ -163,7 +163,7 @@ Namespace SdkLibV53.ComSequence
 
 
             ' The same 60 is sent as the lock TimeOut in EnterDeviceLock.
-            loginRequest = String.Format(loginRequest, m_DeviceManagementInfo.AdminInfo.Password, 60)
+            loginRequest = String.Format(loginRequest, System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password), 60)
 
             hResult = 0
             hDetail = 0
