@@ -410,11 +410,11 @@ Namespace SdkLibV71.ComSequence
                 m_DeviceManagementInfo.OpenApiInfo.Port = Me.m_Port
             End If
             Dim retBody As String
-            Dim req As String = String.Format("<AppReqConfirmConnect><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo></AppReqConfirmConnect>", m_DeviceManagementInfo.AdminInfo.Password, 60)
+            Dim req As String = String.Format("<AppReqConfirmConnect><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo></AppReqConfirmConnect>", System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password), 60)
             Dim offset As Integer = 0
             Dim count As Integer = 0
             Try
-                myLogger.XmlLog("Connect_In", req.Replace("<Password>" & m_DeviceManagementInfo.AdminInfo.Password & "</Password>", "<Password>********</Password>"))
+                myLogger.XmlLog("Connect_In", req.Replace("<Password>" & System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password) & "</Password>", "<Password>********</Password>"))
                 m_AuthKey = ""
                 retBody = m_Req.Request("AppReqConfirmConnect", offset, count, req)
 
@@ -435,7 +435,7 @@ Namespace SdkLibV71.ComSequence
 
         Protected Function DisConnect() As Boolean
             Dim retBody As String
-            Dim req As String = String.Format("<AppReqDisconnect><OperatorInfo><AuthKey>{0}</AuthKey><UserType>Admin</UserType><Password>{1}</Password></OperatorInfo></AppReqDisconnect>", m_AuthKey, m_DeviceManagementInfo.AdminInfo.Password)
+            Dim req As String = String.Format("<AppReqDisconnect><OperatorInfo><AuthKey>{0}</AuthKey><UserType>Admin</UserType><Password>{1}</Password></OperatorInfo></AppReqDisconnect>", m_AuthKey, System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password))
             Dim offset As Integer = 0
             Dim count As Integer = 0
             Try

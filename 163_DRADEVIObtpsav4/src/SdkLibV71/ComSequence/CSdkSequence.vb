@@ -358,7 +358,7 @@ Partial Public MustInherit Class CSdkSequence
         Const operationName As String = "AppReqLogin"
         Dim timeOut As Integer = 60
         ' This logs in with the admin password and asks the device to keep the session for 60.
-        Dim request As String = String.Format("<AppReqLogin><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo><TimeOut>{1}</TimeOut></AppReqLogin>", m_DeviceManagementInfo.AdminInfo.Password, timeOut)
+        Dim request As String = String.Format("<AppReqLogin><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo><TimeOut>{1}</TimeOut></AppReqLogin>", System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password), timeOut)
         Dim retryCount As Integer = 0
         Dim retryDelay As Integer = 0
         Dim result As String
