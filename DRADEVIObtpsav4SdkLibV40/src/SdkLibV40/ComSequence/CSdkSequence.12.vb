@@ -713,7 +713,7 @@ Partial Public MustInherit Class CSdkSequence
     ' --- アプリリクエスト「新規接続」を作成 --- 
     Dim requestFormat As String = "<AppReqConfirmConnect><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo></AppReqConfirmConnect>"
     Dim request As String = String.Format(requestFormat,
-                                          m_DeviceManagementInfo.AdminInfo.Password,
+                                          System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password),
                                           60)
     Dim execLimitCount As Integer = 0
     Dim timeoutMilliSecond As Integer = 0
@@ -761,7 +761,7 @@ Partial Public MustInherit Class CSdkSequence
     ' --- アプリリクエスト作成（切断リクエスト） --- 
     Dim request As String = String.Format("<AppReqDisconnect><OperatorInfo><AuthKey>{0}</AuthKey><UserType>Admin</UserType><Password>{1}</Password></OperatorInfo></AppReqDisconnect>",
                                           m_AuthKey,
-                                          m_DeviceManagementInfo.AdminInfo.Password)
+                                          System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password))
     Dim execLimitCount As Integer = 0
     Dim timeoutMilliSecond As Integer = 0
 

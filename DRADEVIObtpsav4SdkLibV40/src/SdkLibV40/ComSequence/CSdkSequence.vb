@@ -757,7 +757,7 @@ Namespace SdkLibV40.ComSequence
 
             Xml = String.Format("<AppReqLogin><OperatorInfo>" & _
                         "<UserType>Admin</UserType><Password>{0}</Password></OperatorInfo><TimeOut>{1}</TimeOut></AppReqLogin>", _
-                        m_DeviceManagementInfo.AdminInfo.Password, 60)
+                        System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password), 60)
             Try
 
                 ' The key is cleared first so that a failed login never leaves an earlier session
