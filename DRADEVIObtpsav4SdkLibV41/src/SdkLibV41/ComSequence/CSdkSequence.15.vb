@@ -449,7 +449,7 @@ Namespace SdkLibV41.ComSequence
 
             '   OpenAPI Request
             Dim strRequest As String = String.Format("<AppReqConfirmConnect><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo></AppReqConfirmConnect>", _
-                                                     m_DeviceManagementInfo.AdminInfo.Password, 60)
+                                                     System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password), 60)
 
             Dim CONSTRETRY As Integer = 0
             Dim CONSTTIMEOUT As Integer = 0
@@ -498,7 +498,7 @@ Namespace SdkLibV41.ComSequence
 
             '   OpenAPI Request
             Dim strRequest As String = String.Format("<AppReqDisconnect><OperatorInfo><AuthKey>{0}</AuthKey><UserType>Admin</UserType><Password>{1}</Password></OperatorInfo></AppReqDisconnect>", _
-                                                     m_AuthKey, m_DeviceManagementInfo.AdminInfo.Password)
+                                                     m_AuthKey, System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password))
 
             Try
                 ' The request string was already built with the old key above, so AppReqDisconnect
