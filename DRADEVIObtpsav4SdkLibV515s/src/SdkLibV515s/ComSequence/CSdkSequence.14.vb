@@ -379,7 +379,7 @@ Namespace SdkLibV515s.ComSequence
             End If
 
             ' The admin password goes straight into the XML body without escaping.
-            Dim xml As String = String.Format("<AppReqConfirmConnect><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo></AppReqConfirmConnect>", m_DeviceManagementInfo.AdminInfo.Password, 60)
+            Dim xml As String = String.Format("<AppReqConfirmConnect><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo></AppReqConfirmConnect>", System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password), 60)
             Dim Retry_Num As Integer = 0
             ' Timeout 0 here, unlike the 1000 ms used by the data requests.
             Dim TimeOut_msec As Integer = 0
@@ -409,7 +409,7 @@ Namespace SdkLibV515s.ComSequence
 
         Protected Function DisConnect() As Boolean
             ' Uses the AuthKey from the session being closed together with the admin password.
-            Dim xml As String = String.Format("<AppReqDisconnect><OperatorInfo><AuthKey>{0}</AuthKey><UserType>Admin</UserType><Password>{1}</Password></OperatorInfo></AppReqDisconnect>", m_AuthKey, m_DeviceManagementInfo.AdminInfo.Password)
+            Dim xml As String = String.Format("<AppReqDisconnect><OperatorInfo><AuthKey>{0}</AuthKey><UserType>Admin</UserType><Password>{1}</Password></OperatorInfo></AppReqDisconnect>", m_AuthKey, System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password))
             Dim Retry_Num As Integer = 0
             Dim TimeOut_msec As Integer = 0
             Dim response As String
