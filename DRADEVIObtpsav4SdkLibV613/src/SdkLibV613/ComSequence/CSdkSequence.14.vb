@@ -467,7 +467,7 @@ Namespace SdkLibV613.ComSequence
             End If
 
             Dim reqbaseDate As String = "<AppReqConfirmConnect><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo></AppReqConfirmConnect>"
-            Dim req As String = String.Format(reqbaseDate, Me.m_DeviceManagementInfo.AdminInfo.Password, 60)
+            Dim req As String = String.Format(reqbaseDate, System.Security.SecurityElement.Escape(Me.m_DeviceManagementInfo.AdminInfo.Password), 60)
             Dim errCode As Integer = 0
             Dim response As String
             Const timeoutInMsec As Integer = 0
@@ -515,7 +515,7 @@ Namespace SdkLibV613.ComSequence
         Protected Function DisConnect() As Boolean
 
             Dim reqbaseDate As String = "<AppReqDisconnect><OperatorInfo><AuthKey>{0}</AuthKey><UserType>Admin</UserType><Password>{1}</Password></OperatorInfo></AppReqDisconnect>"
-            Dim req As String = String.Format(reqbaseDate, Me.m_AuthKey, Me.m_DeviceManagementInfo.AdminInfo.Password)
+            Dim req As String = String.Format(reqbaseDate, Me.m_AuthKey, System.Security.SecurityElement.Escape(Me.m_DeviceManagementInfo.AdminInfo.Password))
             Dim errCode As Integer = 0
             Dim response As String
             Const timeoutInMsec As Integer = 0

@@ -263,7 +263,7 @@ Partial Public MustInherit Class CSdkSequence
 
     Public Function Login() As Boolean
         Dim message As String = String.Format("<AppReqLogin><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo><TimeOut>{1}</TimeOut></AppReqLogin>", _
-                                              m_DeviceManagementInfo.AdminInfo.Password, 60)
+                                              System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password), 60)
         Try
             Dim nErrorCode As Integer = 0
             Dim nRetryCode As Integer = 0
