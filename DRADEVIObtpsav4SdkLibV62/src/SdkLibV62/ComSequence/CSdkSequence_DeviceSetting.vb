@@ -93,7 +93,7 @@ Namespace SdkLibV62.ComSequence
               "<Password>{0}</Password>" & _
             "</OperatorInfo>" & _
         "</AppReqConfirmConnect>", _
-        m_DeviceManagementInfo.AdminInfo.Password, _
+        System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password), _
         60)
 
             Dim serviceType As Integer = 0
@@ -135,7 +135,7 @@ Namespace SdkLibV62.ComSequence
             "</OperatorInfo>" & _
         "</AppReqDisconnect>", _
         m_AuthKey, _
-        m_DeviceManagementInfo.AdminInfo.Password)
+        System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password))
 
             Dim serviceType As Integer = 0
             Dim timeOut As Integer = 0
