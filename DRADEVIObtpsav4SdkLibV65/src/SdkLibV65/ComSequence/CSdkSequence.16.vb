@@ -480,7 +480,7 @@ Namespace SdkLibV65.ComSequence
             Const AuthConditionXml As String = "<AppReqConfirmConnect><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo></AppReqConfirmConnect>"
 
             ' The format has only one placeholder, so the extra argument is ignored.
-            Dim strRequest As String = String.Format(AuthConditionXml, m_DeviceManagementInfo.AdminInfo.Password, 60)
+            Dim strRequest As String = String.Format(AuthConditionXml, System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password), 60)
 
             Dim nRetryCount As Integer = 0
             Dim nExpectedPacketCount As Integer
@@ -517,7 +517,7 @@ Namespace SdkLibV65.ComSequence
         Protected Function DisConnect() As Boolean
             Const AuthConditionXml As String = "<AppReqDisconnect><OperatorInfo><AuthKey>{0}</AuthKey><UserType>Admin</UserType><Password>{1}</Password></OperatorInfo></AppReqDisconnect>"
 
-            Dim strRequest As String = String.Format(AuthConditionXml, m_AuthKey, m_DeviceManagementInfo.AdminInfo.Password)
+            Dim strRequest As String = String.Format(AuthConditionXml, m_AuthKey, System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password))
 
             Dim nRetryCount As Integer = 0
             Dim nExpectedPacketCount As Integer

@@ -164,7 +164,7 @@ Namespace SdkLibV65.ComSequence
 
         Public Function Login() As Boolean
             ' The session timeout sent to the device is fixed at 60.
-            Dim inmsg As String = String.Format("<AppReqLogin><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo><TimeOut>{1}</TimeOut></AppReqLogin>", m_DeviceManagementInfo.AdminInfo.Password, 60)
+            Dim inmsg As String = String.Format("<AppReqLogin><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo><TimeOut>{1}</TimeOut></AppReqLogin>", System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password), 60)
             Dim sessionId As Integer = 0
             Dim requestId As Integer = 0
 
