@@ -137,14 +137,14 @@ Namespace SdkLibV67.ComSequence
             ' The Admin user type and password are sent in plain text inside the request body.
             ' Whether the link is encrypted depends on m_Ssl.
             Dim _commandReq As String = String.Format("<AppReqConfirmConnect><OperatorInfo><UserType>Admin</UserType><Password>{0}</Password></OperatorInfo></AppReqConfirmConnect>", _
-                                                      Me.m_DeviceManagementInfo.AdminInfo.Password, 60)
+                                                      System.Security.SecurityElement.Escape(Me.m_DeviceManagementInfo.AdminInfo.Password), 60)
             Dim reqType As Integer = 0
             Dim rid As Integer = 0
             Dim result As String
             Try
                 ' The password is masked before logging, but only where it appears exactly as the
                 ' Password element. The reply is logged unchanged.
-                Me.myLogger.XmlLog("Connect_In", _commandReq.Replace("<Password>" & Me.m_DeviceManagementInfo.AdminInfo.Password & "</Password>", "<Password>********</Password>"))
+                Me.myLogger.XmlLog("Connect_In", _commandReq.Replace("<Password>" & System.Security.SecurityElement.Escape(Me.m_DeviceManagementInfo.AdminInfo.Password) & "</Password>", "<Password>********</Password>"))
                 ' The key is cleared before connecting, so a refused or failed connect does not
                 ' leave an earlier session key in place.
                 m_AuthKey = ""
@@ -171,7 +171,7 @@ Namespace SdkLibV67.ComSequence
             ' The request is formatted while m_AuthKey still holds the session key, so it must
             ' stay ahead of the clearing below. Moving it after would send an empty AuthKey.
             Dim _commandReq As String = String.Format("<AppReqDisconnect><OperatorInfo><AuthKey>{0}</AuthKey><UserType>Admin</UserType><Password>{1}</Password></OperatorInfo></AppReqDisconnect>", _
-                                                      m_AuthKey, Me.m_DeviceManagementInfo.AdminInfo.Password)
+                                                      m_AuthKey, System.Security.SecurityElement.Escape(Me.m_DeviceManagementInfo.AdminInfo.Password))
             Dim reqType As Integer = 0
             Dim rid As Integer = 0
 

@@ -341,7 +341,7 @@ Namespace SdkLibV67.ComSequence
                   "</OperatorInfo>" + _
                   "<TimeOut>{2}</TimeOut>" + _
                   "</AppReqLogin>", _
-                    "Admin", m_DeviceManagementInfo.AdminInfo.Password, 60)
+                    "Admin", System.Security.SecurityElement.Escape(m_DeviceManagementInfo.AdminInfo.Password), 60)
 
             Dim retryCount As Integer
             retryCount = 0
