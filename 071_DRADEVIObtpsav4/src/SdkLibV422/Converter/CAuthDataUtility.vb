@@ -44,7 +44,7 @@ Namespace SdkLibV422.Converter
                     ' The password is cleared on the DeviceData entry before Copy is taken. A
                     ' password equal to the one in DeviceDataB02 is therefore Nothing both in the
                     ' list and in DeviceData.
-                    If Not userInfoB02 Is Nothing AndAlso userInfo.AuthUserSetting.Password.Equals(userInfoB02.AuthUserSetting.Password) Then
+                    If Not userInfoB02 Is Nothing AndAlso userInfo.AuthUserSetting.Password IsNot Nothing AndAlso userInfo.AuthUserSetting.Password.Equals(userInfoB02.AuthUserSetting.Password) Then
                         ' 大量設定ファイル、他デバイスインポートで他項目は同じでパスワードのみ異なる場合パスワードを変更したと扱われるため
                         ' パスワードは複合化された文字列を入れるため、変更後との文字列と一致した場合、
                         ' パスワードは共通という扱いのため、ここでとりのそぞく
@@ -427,7 +427,7 @@ Namespace SdkLibV422.Converter
                     trackInfoB02 = device.DeviceDataB02.Authentication.TrackCollection.ItemByTrackID(CInt(trackInfo.TrackSetting.TrackID))
                     ' A track password equal to the one in DeviceDataB02 is cleared on the
                     ' DeviceData entry before Copy is taken.
-                    If Not trackInfoB02 Is Nothing AndAlso trackInfo.TrackSetting.TrackPassword.Equals(trackInfoB02.TrackSetting.TrackPassword) Then
+                    If Not trackInfoB02 Is Nothing AndAlso trackInfo.TrackSetting.TrackPassword IsNot Nothing AndAlso trackInfo.TrackSetting.TrackPassword.Equals(trackInfoB02.TrackSetting.TrackPassword) Then
                         ' 大量設定ファイル、他デバイスインポートで他項目は同じでパスワードのみ異なる場合パスワードを変更したと扱われるため
                         ' パスワードは複合化された文字列を入れるため、変更後との文字列と一致した場合、
                         ' パスワードは共通という扱いのため、ここでとりのそぞく
