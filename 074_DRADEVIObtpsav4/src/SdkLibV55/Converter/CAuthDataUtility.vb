@@ -34,8 +34,8 @@ Namespace SdkLibV55.Converter
                     dup = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(setuserinfo.AuthUserSetting.AuthNo))
                     If dup Is Nothing Then
                     Else
-                        ' Password must not be Nothing here, because Equals is called on it.
-                        If (setuserinfo.AuthUserSetting.Password.Equals(dup.AuthUserSetting.Password)) Then
+                        ' A Nothing password is left as it is.
+                        If (setuserinfo.AuthUserSetting.Password IsNot Nothing AndAlso setuserinfo.AuthUserSetting.Password.Equals(dup.AuthUserSetting.Password)) Then
                             ' The password is cleared on the item in the source collection as well
                             ' as in the copy added below.
                             setuserinfo.AuthUserSetting.Password = Nothing
@@ -429,8 +429,8 @@ Namespace SdkLibV55.Converter
                     dup = device.DeviceDataB02.Authentication.TrackCollection.ItemByTrackID(CInt(innerTrackInfo.TrackSetting.TrackID))
                     If (dup Is Nothing) Then
                     Else
-                        ' TrackPassword must not be Nothing here.
-                        If (innerTrackInfo.TrackSetting.TrackPassword.Equals(dup.TrackSetting.TrackPassword)) Then
+                        ' A Nothing TrackPassword is left as it is.
+                        If (innerTrackInfo.TrackSetting.TrackPassword IsNot Nothing AndAlso innerTrackInfo.TrackSetting.TrackPassword.Equals(dup.TrackSetting.TrackPassword)) Then
                             innerTrackInfo.TrackSetting.TrackPassword = Nothing
                         End If
                     End If
