@@ -34,7 +34,7 @@ Namespace SdkLibV54.Converter
                     Dim deviceBaseUserInfo As CUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(registUserInfo.AuthUserSetting.AuthNo)
                     ' A password equal to the device's base value is cleared on the caller's item
                     ' before copying, so the copy carries no password when it is unchanged.
-                    If Not deviceBaseUserInfo Is Nothing AndAlso registUserInfo.AuthUserSetting.Password.Equals(deviceBaseUserInfo.AuthUserSetting.Password) Then
+                    If Not deviceBaseUserInfo Is Nothing AndAlso registUserInfo.AuthUserSetting.Password IsNot Nothing AndAlso registUserInfo.AuthUserSetting.Password.Equals(deviceBaseUserInfo.AuthUserSetting.Password) Then
                         registUserInfo.AuthUserSetting.Password = Nothing
                     End If
                     CreateRegistUserList.Add(registUserInfo.Copy)
@@ -343,7 +343,7 @@ Namespace SdkLibV54.Converter
                     Dim deviceBaseTrackInfo As CTrackInfo = device.DeviceDataB02.Authentication.TrackCollection.ItemByTrackID(registTrackInfo.TrackSetting.TrackID)
                     ' A password equal to the base value is cleared on the caller's item, so the
                     ' copy carries none when it is unchanged.
-                    If Not deviceBaseTrackInfo Is Nothing AndAlso registTrackInfo.TrackSetting.TrackPassword.Equals(deviceBaseTrackInfo.TrackSetting.TrackPassword) Then
+                    If Not deviceBaseTrackInfo Is Nothing AndAlso registTrackInfo.TrackSetting.TrackPassword IsNot Nothing AndAlso registTrackInfo.TrackSetting.TrackPassword.Equals(deviceBaseTrackInfo.TrackSetting.TrackPassword) Then
                         registTrackInfo.TrackSetting.TrackPassword = Nothing
                     End If
 
