@@ -58,7 +58,7 @@ Public Class CAuthDataUtility
                         ' A password equal to the one on the device is set to Nothing, so the
                         ' entry does not carry an unchanged password. A changed or new password
                         ' stays.
-                        If user.AuthUserSetting.Password.Equals(deviceUser.AuthUserSetting.Password) Then
+                        If user.AuthUserSetting.Password IsNot Nothing AndAlso user.AuthUserSetting.Password.Equals(deviceUser.AuthUserSetting.Password) Then
                             user.AuthUserSetting.Password = Nothing
                         End If
                     End If
@@ -773,7 +773,7 @@ Public Class CAuthDataUtility
                     '認証用共通パラメータ要素：パスワード - Check that the user's password has no change
                     deviceUser = device.DeviceDataB02VLAN.Authentication.UserCollection.ItemByAuthNo(user.AuthUserSetting.AuthNo)
                     If Not deviceUser Is Nothing Then
-                        If user.AuthUserSetting.Password.Equals(deviceUser.AuthUserSetting.Password) Then
+                        If user.AuthUserSetting.Password IsNot Nothing AndAlso user.AuthUserSetting.Password.Equals(deviceUser.AuthUserSetting.Password) Then
                             user.AuthUserSetting.Password = Nothing
                         End If
                     End If
@@ -919,7 +919,7 @@ Public Class CAuthDataUtility
                     If Not deviceTrack Is Nothing Then
                         ' Same rule as for users: a track password equal to the device's one is
                         ' cleared.
-                        If track.TrackSetting.TrackPassword.Equals(deviceTrack.TrackSetting.TrackPassword) Then
+                        If track.TrackSetting.TrackPassword IsNot Nothing AndAlso track.TrackSetting.TrackPassword.Equals(deviceTrack.TrackSetting.TrackPassword) Then
                             track.TrackSetting.TrackPassword = Nothing
                         End If
                     End If
