@@ -32,7 +32,7 @@ Public Class CAuthDataUtility
                     userInfo.AuthUserSetting.AuthNo = "0"
                 End If
                 beforeUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(Integer.Parse(userInfo.AuthUserSetting.AuthNo))
-                If beforeUserInfo IsNot Nothing AndAlso userInfo.AuthUserSetting.Password.Equals(beforeUserInfo.AuthUserSetting.Password) Then
+                If beforeUserInfo IsNot Nothing AndAlso userInfo.AuthUserSetting.Password IsNot Nothing AndAlso userInfo.AuthUserSetting.Password.Equals(beforeUserInfo.AuthUserSetting.Password) Then
                     ' A password equal to the device's is sent as Nothing, the same rule the card
                     ' ID lists follow for passwords.
                     userInfo.AuthUserSetting.Password = Nothing
@@ -591,8 +591,8 @@ NEXT_LABEL:
                     trackCompletedInfo.TrackSetting.TrackID = "0"
                 End If
                 beforeTrackInfo = device.DeviceDataB02.Authentication.TrackCollection.ItemByTrackID(Integer.Parse(trackCompletedInfo.TrackSetting.TrackID))
-                ' TrackPassword must be set here, since Equals is called on it.
-                If beforeTrackInfo IsNot Nothing AndAlso trackCompletedInfo.TrackSetting.TrackPassword.Equals(beforeTrackInfo.TrackSetting.TrackPassword) Then
+                ' A Nothing TrackPassword is left as it is.
+                If beforeTrackInfo IsNot Nothing AndAlso trackCompletedInfo.TrackSetting.TrackPassword IsNot Nothing AndAlso trackCompletedInfo.TrackSetting.TrackPassword.Equals(beforeTrackInfo.TrackSetting.TrackPassword) Then
                     trackCompletedInfo.TrackSetting.TrackPassword = Nothing
                 End If
                 destTrackList.Add(trackCompletedInfo.Copy)
@@ -600,7 +600,7 @@ NEXT_LABEL:
             ElseIf trackCompletedInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                 'MFD上で、更新時、同じパスワードの場合、MFD側のパスワードを変更せず、異なる場合、新しいパスワードを設定する。
                 beforeTrackInfo = device.DeviceDataB02.Authentication.TrackCollection.ItemByTrackID(Integer.Parse(trackCompletedInfo.TrackSetting.TrackID))
-                If beforeTrackInfo IsNot Nothing AndAlso trackCompletedInfo.TrackSetting.TrackPassword.Equals(beforeTrackInfo.TrackSetting.TrackPassword) Then
+                If beforeTrackInfo IsNot Nothing AndAlso trackCompletedInfo.TrackSetting.TrackPassword IsNot Nothing AndAlso trackCompletedInfo.TrackSetting.TrackPassword.Equals(beforeTrackInfo.TrackSetting.TrackPassword) Then
                     trackCompletedInfo.TrackSetting.TrackPassword = Nothing
                 End If
                 destTrackList.Add(trackCompletedInfo.Copy)
