@@ -50,7 +50,7 @@ Namespace SdkLibV71.Converter
                         preInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(userInfo.AuthUserSetting.AuthNo))
                     End If
                     If (preInfo IsNot Nothing) Then
-                        If userInfo.AuthUserSetting.Password.Equals(preInfo.AuthUserSetting.Password) Then
+                        If userInfo.AuthUserSetting.Password IsNot Nothing AndAlso userInfo.AuthUserSetting.Password.Equals(preInfo.AuthUserSetting.Password) Then
                             userInfo.AuthUserSetting.Password = Nothing
                         End If
                     End If
@@ -422,7 +422,7 @@ Namespace SdkLibV71.Converter
                     If (preTrackInfo IsNot Nothing) Then
                         ' A track password equal to the earlier one is cleared, so only changed
                         ' passwords stay set.
-                        If trackInfo.TrackSetting.TrackPassword.Equals(preTrackInfo.TrackSetting.TrackPassword) Then
+                        If trackInfo.TrackSetting.TrackPassword IsNot Nothing AndAlso trackInfo.TrackSetting.TrackPassword.Equals(preTrackInfo.TrackSetting.TrackPassword) Then
                             trackInfo.TrackSetting.TrackPassword = Nothing
                         End If
                     End If
@@ -1002,7 +1002,7 @@ Namespace SdkLibV71.Converter
                     End If
                     preUserInfo = device.DeviceDataB02VLAN.Authentication.UserCollection.ItemByAuthNo(CInt(userInfo.AuthUserSetting.AuthNo))
                     If (preUserInfo IsNot Nothing) Then
-                        If userInfo.AuthUserSetting.Password.Equals(preUserInfo.AuthUserSetting.Password) Then
+                        If userInfo.AuthUserSetting.Password IsNot Nothing AndAlso userInfo.AuthUserSetting.Password.Equals(preUserInfo.AuthUserSetting.Password) Then
                             userInfo.AuthUserSetting.Password = Nothing
                         End If
                     End If
