@@ -44,7 +44,7 @@ Namespace SdkLibV41.Converter
                     '登録前のパスワードと登録直後のパスワードが同じ場合(*が8文字の場合)は
                     'パスワード変更無しと判断し、メソッドコール時にパスワードがnullの場合
                     '内部でパスワードの黒隠しを行うのでパスワードをnullに設定する
-                    If (userInfo.AuthUserSetting.Password.Equals(beforeUserInfo.AuthUserSetting.Password)) Then
+                    If (userInfo.AuthUserSetting.Password IsNot Nothing AndAlso userInfo.AuthUserSetting.Password.Equals(beforeUserInfo.AuthUserSetting.Password)) Then
                         userInfo.AuthUserSetting.Password = Nothing
                     End If
                 End If
@@ -437,7 +437,7 @@ Namespace SdkLibV41.Converter
                         '登録前のパスワードと登録直後のパスワードが同じ場合(*が8文字の場合)は
                         'パスワード変更無しと判断し、メソッドコール時にパスワードがnullの場合
                         '内部でパスワードの黒隠しを行うのでパスワードをnullに設定する
-                        If (trackInfo.TrackSetting.TrackPassword.Equals(beforeTrackInfo.TrackSetting.TrackPassword)) Then
+                        If (trackInfo.TrackSetting.TrackPassword IsNot Nothing AndAlso trackInfo.TrackSetting.TrackPassword.Equals(beforeTrackInfo.TrackSetting.TrackPassword)) Then
                             trackInfo.TrackSetting.TrackPassword = Nothing
                         End If
                     End If
