@@ -42,7 +42,7 @@ Namespace SdkLibV515s.Converter
                     ' A password equal to the one in DeviceDataB02 is set to Nothing on the
                     ' DeviceData entry. The Copy below is taken afterwards, so the returned entry
                     ' carries Nothing for an unchanged password.
-                    If (Not (oldUser Is Nothing)) AndAlso sourceUser.AuthUserSetting.Password.Equals(oldUser.AuthUserSetting.Password) Then
+                    If (Not (oldUser Is Nothing)) AndAlso sourceUser.AuthUserSetting.Password IsNot Nothing AndAlso sourceUser.AuthUserSetting.Password.Equals(oldUser.AuthUserSetting.Password) Then
                         sourceUser.AuthUserSetting.Password = Nothing
                     End If
                     oldUserList.Add(sourceUser.Copy)
@@ -513,7 +513,7 @@ NEXT_SECOND:
                     oldTrack = device.DeviceDataB02.Authentication.TrackCollection.ItemByTrackID(CType(sourceTrack.TrackSetting.TrackID, Integer))
                     ' As for users, an unchanged TrackPassword is set to Nothing on the source
                     ' entry before the Copy.
-                    If (Not (oldTrack Is Nothing)) AndAlso sourceTrack.TrackSetting.TrackPassword.Equals(oldTrack.TrackSetting.TrackPassword) Then
+                    If (Not (oldTrack Is Nothing)) AndAlso sourceTrack.TrackSetting.TrackPassword IsNot Nothing AndAlso sourceTrack.TrackSetting.TrackPassword.Equals(oldTrack.TrackSetting.TrackPassword) Then
                         sourceTrack.TrackSetting.TrackPassword = Nothing
                     End If
                     oldTrackList.Add(sourceTrack.Copy)
