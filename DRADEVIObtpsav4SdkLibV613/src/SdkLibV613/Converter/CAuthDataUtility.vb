@@ -41,7 +41,7 @@ Namespace SdkLibV613.Converter
                     TargetUserInfoB02 = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(SourceUserInfo.AuthUserSetting.AuthNo)
 
                     If TargetUserInfoB02 IsNot Nothing AndAlso _
-                      SourceUserInfo.AuthUserSetting.Password.Equals(TargetUserInfoB02.AuthUserSetting.Password) Then
+                      SourceUserInfo.AuthUserSetting.Password IsNot Nothing AndAlso SourceUserInfo.AuthUserSetting.Password.Equals(TargetUserInfoB02.AuthUserSetting.Password) Then
                         ' The password is cleared on the source entry before the copy, so
                         ' DeviceData also keeps Nothing after this call.
                         SourceUserInfo.AuthUserSetting.Password = Nothing
@@ -509,7 +509,7 @@ Namespace SdkLibV613.Converter
                     ' An unchanged track password is cleared on the source before copying, so
                     ' DeviceData keeps Nothing too.
                     If TargetTrackInfoB02 IsNot Nothing AndAlso _
-                      SourceTrackInfo.TrackSetting.TrackPassword.Equals(TargetTrackInfoB02.TrackSetting.TrackPassword) Then
+                      SourceTrackInfo.TrackSetting.TrackPassword IsNot Nothing AndAlso SourceTrackInfo.TrackSetting.TrackPassword.Equals(TargetTrackInfoB02.TrackSetting.TrackPassword) Then
                         SourceTrackInfo.TrackSetting.TrackPassword = Nothing
                     End If
 
