@@ -45,7 +45,7 @@ Namespace SdkLibV65.Converter
                     If _beforeUserInfo IsNot Nothing Then
                         ' A password equal to the stored one is replaced with Nothing, so only
                         ' changed passwords travel in the returned list.
-                        If userInfo.AuthUserSetting.Password.Equals(_beforeUserInfo.AuthUserSetting.Password) Then
+                        If userInfo.AuthUserSetting.Password IsNot Nothing AndAlso userInfo.AuthUserSetting.Password.Equals(_beforeUserInfo.AuthUserSetting.Password) Then
                             userInfo.AuthUserSetting.Password = Nothing
                         End If
                     End If
@@ -419,7 +419,7 @@ EndProcess:
                     ' TrackPassword equal to the stored one is replaced with Nothing.
                     _beforeTrackInfo = device.DeviceDataB02.Authentication.TrackCollection.ItemByTrackID(CInt(trackInfo.TrackSetting.TrackID))
                     If _beforeTrackInfo IsNot Nothing Then
-                        If trackInfo.TrackSetting.TrackPassword.Equals(_beforeTrackInfo.TrackSetting.TrackPassword) Then
+                        If trackInfo.TrackSetting.TrackPassword IsNot Nothing AndAlso trackInfo.TrackSetting.TrackPassword.Equals(_beforeTrackInfo.TrackSetting.TrackPassword) Then
                             trackInfo.TrackSetting.TrackPassword = Nothing
                         End If
                     End If
