@@ -44,7 +44,7 @@ Namespace SdkLibV67.Converter
           Dim srcUserinfo As CUserInfo = SourceList.ItemByAuthNo(CInt(DeleteUserInfo.AuthUserSetting.AuthNo))
           ' When the password matches the one held for the same AuthNo, it is set to Nothing so an
           ' unchanged password is not sent again.
-          If srcUserinfo IsNot Nothing AndAlso DeleteUserInfo.AuthUserSetting.Password.Equals(srcUserinfo.AuthUserSetting.Password) Then
+          If srcUserinfo IsNot Nothing AndAlso DeleteUserInfo.AuthUserSetting.Password IsNot Nothing AndAlso DeleteUserInfo.AuthUserSetting.Password.Equals(srcUserinfo.AuthUserSetting.Password) Then
             DeleteUserInfo.AuthUserSetting.Password = Nothing
           End If
           DestList.Add(DeleteUserInfo.Copy)
@@ -403,7 +403,7 @@ AndAlso (userInfo.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(userInfo.Us
           End If
           SourceList = device.DeviceDataB02.Authentication.TrackCollection
           Dim srcTrackinfo As CTrackInfo = SourceList.ItemByTrackID(CInt(DeleteTrackInfo.TrackSetting.TrackID))
-          If srcTrackinfo IsNot Nothing AndAlso DeleteTrackInfo.TrackSetting.TrackPassword.Equals(srcTrackinfo.TrackSetting.TrackPassword) Then
+          If srcTrackinfo IsNot Nothing AndAlso DeleteTrackInfo.TrackSetting.TrackPassword IsNot Nothing AndAlso DeleteTrackInfo.TrackSetting.TrackPassword.Equals(srcTrackinfo.TrackSetting.TrackPassword) Then
             DeleteTrackInfo.TrackSetting.TrackPassword = Nothing
           End If
           DestList.Add(DeleteTrackInfo.Copy)
