@@ -21,10 +21,11 @@ Public Class SdkLibV69Tests
         Return info
     End Function
 
-    Private Function Load(ByVal info As CDeviceManagementInfo) As CLoadController
+    Private Function Load(ByVal info As CDeviceManagementInfo, Optional ByVal device As StandInDevice = Nothing) As CLoadController
+        Dim folder As String = If(device, m_Device).Folder
         Dim controller As CLoadController = Nothing
         StandInDevice.OnUiThread(Sub()
-                                     controller = New CLoadController(m_Device.Folder, m_Device.Folder, "key", info, Nothing, False, False, True)
+                                     controller = New CLoadController(folder, folder, "key", info, Nothing, False, False, True)
                                      controller.Execute()
                                  End Sub)
         Return controller
@@ -71,6 +72,39 @@ Public Class SdkLibV69Tests
 
         Assert.True(writer.LoadResult, writer.LastError.ToString())
         Assert.Equal({"Sales", "Helpdesk", "Accounts"}, Names(Load(DeviceInfo()).Device.DeviceDataB02))
+    End Sub
+
+    <Fact>
+    Public Sub WriteRenamesAUserWhosePasswordIsNotSet()
+        Dim info As CDeviceManagementInfo = DeviceInfo()
+        Dim device As CDevice = Load(info).Device
+        device.DeviceData = device.DeviceDataB02.Copy()
+        device.DeviceDataB01 = device.DeviceDataB02.Copy()
+        Dim user As Device.UserAuth.CUserInfo = device.DeviceData.Authentication.UserCollection.Cast(Of Device.UserAuth.CUserInfo)().First(Function(u) u.AuthUserSetting.UserName = "bob")
+        user.AuthUserSetting.UserName = "robert"
+        user.AuthUserSetting.Password = Nothing
+        user.EditFlag = EditFlag.Modified
+
+        Dim writer As CWriteController = Nothing
+        StandInDevice.OnUiThread(Sub()
+                                     writer = New CWriteController(m_Device.Folder, m_Device.Folder, "key", device, info, False, False, Nothing)
+                                     writer.Execute()
+                                 End Sub)
+
+        Assert.True(writer.LoadResult, writer.LastError.ToString())
+        Assert.Equal({"alice", "robert"}, Load(DeviceInfo()).Device.DeviceDataB02.Authentication.UserCollection.Cast(Of Device.UserAuth.CUserInfo)().Select(Function(u) u.AuthUserSetting.UserName).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub LoadLogsInWithAnAdminPasswordHoldingXmlMarkup()
+        Dim data As String = Path.Combine(m_Device.Folder, "device-markup.xml")
+        File.WriteAllText(data, File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device6x.xml")).Replace("<AdminPassword>12345678<", "<AdminPassword>a&amp;b&lt;c<"))
+        Using device As New StandInDevice(data)
+            Dim info As CDeviceManagementInfo = device.DeviceInfo("a&b<c")
+            info.LoadConfigList.Add(New CLoadConfig(CEnumDefine.EFunction.DEVICE_SETTING) With {.DoLoad = False})
+            Dim controller As CLoadController = Load(info, device)
+            Assert.True(controller.LoadResult, controller.LastError.ToString())
+        End Using
     End Sub
 
 End Class
