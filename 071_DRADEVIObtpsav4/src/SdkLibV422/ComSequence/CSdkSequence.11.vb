@@ -168,7 +168,7 @@ Partial Public MustInherit Class CSdkSequence
                     If CMessageUtility.IsAck(ReqResult_xml1, m_MessageNamespace) Then
                         SuccessInsert = SuccessInsert + 1
                         If isPasswordType Then
-                            log("RegistTrackSetting", True, _trackinfo.TrackSetting.TrackPassword)
+                            log("RegistTrackSetting", True, _trackinfo.TrackSetting.TrackID)
                         Else
                             log("RegistTrackSetting", True, _trackinfo.TrackSetting.TrackName)
                         End If
@@ -185,7 +185,7 @@ Partial Public MustInherit Class CSdkSequence
 
                         End If
                         If isPasswordType Then
-                            log("RegistTrackSetting", False, _trackinfo.TrackSetting.TrackPassword)
+                            log("RegistTrackSetting", False, _trackinfo.TrackSetting.TrackID)
                         Else
                             log("RegistTrackSetting", False, _trackinfo.TrackSetting.TrackName)
                         End If
@@ -252,7 +252,7 @@ Partial Public MustInherit Class CSdkSequence
                 If CMessageUtility.IsAck(ReqResult_xml1, m_MessageNamespace) Then
                     SuccessInsert = SuccessInsert + 1
                     If isPasswordType Then
-                        log("RegistTrackSetting", True, _trackinfo.TrackSetting.TrackPassword)
+                        log("RegistTrackSetting", True, _trackinfo.TrackSetting.TrackID)
                     Else
                         log("RegistTrackSetting", True, _trackinfo.TrackSetting.TrackName)
                     End If
@@ -269,7 +269,7 @@ Partial Public MustInherit Class CSdkSequence
 
                     End If
                     If isPasswordType Then
-                        log("RegistTrackSetting", False, _trackinfo.TrackSetting.TrackPassword)
+                        log("RegistTrackSetting", False, _trackinfo.TrackSetting.TrackID)
                     Else
                         log("RegistTrackSetting", False, _trackinfo.TrackSetting.TrackName)
                     End If
@@ -327,7 +327,7 @@ Partial Public MustInherit Class CSdkSequence
                     If CMessageUtility.IsAck(ReqResult_xml1, m_MessageNamespace) Then
                         SuccessInsert = SuccessInsert + 1
                         If isPasswordType Then
-                            log("RegistTrackSetting", True, _trackinfo.TrackSetting.TrackPassword)
+                            log("RegistTrackSetting", True, _trackinfo.TrackSetting.TrackID)
                         Else
                             log("RegistTrackSetting", True, _trackinfo.TrackSetting.TrackName)
                         End If
@@ -344,7 +344,7 @@ Partial Public MustInherit Class CSdkSequence
 
                         End If
                         If isPasswordType Then
-                            log("RegistTrackSetting", False, _trackinfo.TrackSetting.TrackPassword)
+                            log("RegistTrackSetting", False, _trackinfo.TrackSetting.TrackID)
                         Else
                             log("RegistTrackSetting", False, _trackinfo.TrackSetting.TrackName)
                         End If
