@@ -348,7 +348,7 @@ Namespace SdkLibV521.ComSequence
                         If CMessageUtility.IsAck(xml, m_MessageNamespace) Then
                             successNumber = successNumber + 1
                             If isPasswordOnly Then
-                                log("RegistTrackSetting", True, info.TrackSetting.TrackPassword)
+                                log("RegistTrackSetting", True, info.TrackSetting.TrackID)
                             Else
                                 log("RegistTrackSetting", True, info.TrackSetting.TrackName)
                             End If
@@ -365,7 +365,7 @@ Namespace SdkLibV521.ComSequence
                                 name = m_Fault.detail.Result.ErrorDetails
                             End If
                             If isPasswordOnly Then
-                                log("RegistTrackSetting", False, info.TrackSetting.TrackPassword)
+                                log("RegistTrackSetting", False, info.TrackSetting.TrackID)
                             Else
                                 log("RegistTrackSetting", False, info.TrackSetting.TrackName)
                             End If
@@ -439,7 +439,7 @@ Namespace SdkLibV521.ComSequence
                     If CMessageUtility.IsAck(xml, m_MessageNamespace) Then
                         successNumber = successNumber + 1
                         If isPasswordOnly Then
-                            log("RegistTrackSetting", True, info.TrackSetting.TrackPassword)
+                            log("RegistTrackSetting", True, info.TrackSetting.TrackID)
                         Else
                             log("RegistTrackSetting", True, info.TrackSetting.TrackName)
                         End If
@@ -454,7 +454,7 @@ Namespace SdkLibV521.ComSequence
                             name = m_Fault.detail.Result.ErrorDetails
                         End If
                         If isPasswordOnly Then
-                            log("RegistTrackSetting", False, info.TrackSetting.TrackPassword)
+                            log("RegistTrackSetting", False, info.TrackSetting.TrackID)
                         Else
                             log("RegistTrackSetting", False, info.TrackSetting.TrackName)
                         End If
@@ -532,7 +532,7 @@ Namespace SdkLibV521.ComSequence
                         If CMessageUtility.IsAck(xml, m_MessageNamespace) Then
                             successNumber = successNumber + 1
                             If isPasswordOnly Then
-                                log("RegistTrackSetting", True, info.TrackSetting.TrackPassword)
+                                log("RegistTrackSetting", True, info.TrackSetting.TrackID)
                             Else
                                 log("RegistTrackSetting", True, info.TrackSetting.TrackName)
                             End If
@@ -547,7 +547,7 @@ Namespace SdkLibV521.ComSequence
                                 name = m_Fault.detail.Result.ErrorDetails
                             End If
                             If isPasswordOnly Then
-                                log("RegistTrackSetting", False, info.TrackSetting.TrackPassword)
+                                log("RegistTrackSetting", False, info.TrackSetting.TrackID)
                             Else
                                 log("RegistTrackSetting", False, info.TrackSetting.TrackName)
                             End If
