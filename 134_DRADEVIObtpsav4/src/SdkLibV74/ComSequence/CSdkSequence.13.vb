@@ -670,10 +670,10 @@ Namespace SdkLibV74.ComSequence
 
                     If CMessageUtility.IsAck(xmlRes, Me.m_MessageNamespace) Then
                         successCount += 1
-                        ' The log names the entry by its password when the track type is
+                        ' The log names the entry by its TrackID when the track type is
                         ' password-only, and by its name otherwise.
                         If IsTrackTypePasswordOnly Then
-                            log("RegistTrackSetting", True, _trackInfo.TrackSetting.TrackPassword)
+                            log("RegistTrackSetting", True, _trackInfo.TrackSetting.TrackID)
                         Else
                             log("RegistTrackSetting", True, _trackInfo.TrackSetting.TrackName)
                         End If
@@ -690,7 +690,7 @@ Namespace SdkLibV74.ComSequence
                             errMsg = Me.m_Fault.detail.Result.ErrorDetails
                         End If
                         If IsTrackTypePasswordOnly Then
-                            log("RegistTrackSetting", False, _trackInfo.TrackSetting.TrackPassword)
+                            log("RegistTrackSetting", False, _trackInfo.TrackSetting.TrackID)
                         Else
                             log("RegistTrackSetting", False, _trackInfo.TrackSetting.TrackName)
                         End If
@@ -791,7 +791,7 @@ Namespace SdkLibV74.ComSequence
                     If CMessageUtility.IsAck(xmlRes, Me.m_MessageNamespace) Then
                         successCount += 1
                         If IsTrackTypePasswordOnly Then
-                            log("RegistTrackSetting", True, _trackInfo.TrackSetting.TrackPassword)
+                            log("RegistTrackSetting", True, _trackInfo.TrackSetting.TrackID)
                         Else
                             log("RegistTrackSetting", True, _trackInfo.TrackSetting.TrackName)
                         End If
@@ -806,7 +806,7 @@ Namespace SdkLibV74.ComSequence
                             errMsg = Me.m_Fault.detail.Result.ErrorDetails
                         End If
                         If IsTrackTypePasswordOnly Then
-                            log("RegistTrackSetting", False, _trackInfo.TrackSetting.TrackPassword)
+                            log("RegistTrackSetting", False, _trackInfo.TrackSetting.TrackID)
                         Else
                             log("RegistTrackSetting", False, _trackInfo.TrackSetting.TrackName)
                         End If

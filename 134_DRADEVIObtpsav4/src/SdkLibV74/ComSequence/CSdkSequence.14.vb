@@ -71,7 +71,7 @@ Namespace SdkLibV74.ComSequence
                     If CMessageUtility.IsAck(resReqSetTrackSetting, m_MessageNamespace) Then
                         index += 1
                         If bPasswordOnly Then
-                            Me.log("RegistTrackSetting", True, trackInfo.TrackSetting.TrackPassword)
+                            Me.log("RegistTrackSetting", True, trackInfo.TrackSetting.TrackID)
                         Else
                             Me.log("RegistTrackSetting", True, trackInfo.TrackSetting.TrackName)
                         End If
@@ -90,7 +90,7 @@ Namespace SdkLibV74.ComSequence
                             resultDetailFault = m_Fault.detail.Result.ErrorDetails
                         End If
                         If bPasswordOnly Then
-                            Me.log("RegistTrackSetting", False, trackInfo.TrackSetting.TrackPassword)
+                            Me.log("RegistTrackSetting", False, trackInfo.TrackSetting.TrackID)
                         Else
                             Me.log("RegistTrackSetting", False, trackInfo.TrackSetting.TrackName)
                         End If
