@@ -504,7 +504,7 @@ Namespace SdkLibV53.ComSequence
 						If CMessageUtility.IsAck(resMsg, m_MessageNamespace) Then
 							regCompleteCount += 1
 							If isPasswordOnly Then
-								log("RegistTrackSetting", True, trackInfo.TrackSetting.TrackPassword)
+								log("RegistTrackSetting", True, trackInfo.TrackSetting.TrackID)
 							Else
 								' Logs by TrackName unless the track type is password-only.
 								log("RegistTrackSetting", True, trackInfo.TrackSetting.TrackName)
@@ -524,7 +524,7 @@ Namespace SdkLibV53.ComSequence
 								errString = m_Fault.detail.Result.ErrorDetails
 							End If
 							If isPasswordOnly Then
-								log("RegistTrackSetting", False, trackInfo.TrackSetting.TrackPassword)
+								log("RegistTrackSetting", False, trackInfo.TrackSetting.TrackID)
 							Else
 								log("RegistTrackSetting", False, trackInfo.TrackSetting.TrackName)
 							End If
@@ -610,7 +610,7 @@ Namespace SdkLibV53.ComSequence
 					If CMessageUtility.IsAck(resMsg, m_MessageNamespace) Then
 						regCompleteCount += 1
 						If isPasswordOnly Then
-							log("RegistTrackSetting", True, trackInfo.TrackSetting.TrackPassword)
+							log("RegistTrackSetting", True, trackInfo.TrackSetting.TrackID)
 						Else
 							log("RegistTrackSetting", True, trackInfo.TrackSetting.TrackName)
 						End If
@@ -628,7 +628,7 @@ Namespace SdkLibV53.ComSequence
 							errString = m_Fault.detail.Result.ErrorDetails
 						End If
 						If isPasswordOnly Then
-							log("RegistTrackSetting", False, trackInfo.TrackSetting.TrackPassword)
+							log("RegistTrackSetting", False, trackInfo.TrackSetting.TrackID)
 						Else
 							log("RegistTrackSetting", False, trackInfo.TrackSetting.TrackName)
 						End If

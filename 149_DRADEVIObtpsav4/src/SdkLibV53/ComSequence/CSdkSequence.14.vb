@@ -102,10 +102,10 @@ Namespace SdkLibV53.ComSequence
                         ' registered earlier stay on the device, and False is returned.
                         If CMessageUtility.IsAck(Response, m_MessageNamespace) Then
                             executedCount += 1
-                            ' In password-only mode the log identifies the item by its password.
+                            ' In password-only mode the log identifies the item by its TrackID.
                             ' Otherwise it uses the track name.
                             If isPasswordOnly = True Then
-                                log("RegistTrackSetting", True, CurrentTrackItem.TrackSetting.TrackPassword)
+                                log("RegistTrackSetting", True, CurrentTrackItem.TrackSetting.TrackID)
                             Else
                                 log("RegistTrackSetting", True, CurrentTrackItem.TrackSetting.TrackName)
                             End If
@@ -124,7 +124,7 @@ Namespace SdkLibV53.ComSequence
                             End If
 
                             If isPasswordOnly = True Then
-                                log("RegistTrackSetting", False, CurrentTrackItem.TrackSetting.TrackPassword)
+                                log("RegistTrackSetting", False, CurrentTrackItem.TrackSetting.TrackID)
                             Else
                                 log("RegistTrackSetting", False, CurrentTrackItem.TrackSetting.TrackName)
                             End If
