@@ -86,7 +86,7 @@ Namespace SdkLibV71.ComSequence
 						If CMessageUtility.IsAck(strRes, m_MessageNamespace) Then
 							SuccessCount += 1
 							If modeIsTrackPassword Then
-								log("RegistTrackSetting", True, tmpTrackInfo.TrackSetting.TrackPassword)
+								log("RegistTrackSetting", True, tmpTrackInfo.TrackSetting.TrackID)
 							Else
 								log("RegistTrackSetting", True, tmpTrackInfo.TrackSetting.TrackName)
 							End If
@@ -103,7 +103,7 @@ Namespace SdkLibV71.ComSequence
 							End If
 
 							If modeIsTrackPassword Then
-								log("RegistTrackSetting", False, tmpTrackInfo.TrackSetting.TrackPassword)
+								log("RegistTrackSetting", False, tmpTrackInfo.TrackSetting.TrackID)
 							Else
 								log("RegistTrackSetting", False, tmpTrackInfo.TrackSetting.TrackName)
 							End If
