@@ -199,7 +199,7 @@ Namespace SdkLibV345.ComSequence
                         If CMessageUtility.IsAck(resXML, m_MessageNamespace) = True Then
                             successTrack += 1
                             If isPasswordOnly Then
-                                log("RegistTrackSetting", True, oneTrackInfo.TrackSetting.TrackPassword)
+                                log("RegistTrackSetting", True, oneTrackInfo.TrackSetting.TrackID)
                             Else
                                 log("RegistTrackSetting", True, oneTrackInfo.TrackSetting.TrackName)
                             End If
@@ -221,7 +221,7 @@ Namespace SdkLibV345.ComSequence
                             End If
 
                             If isPasswordOnly Then
-                                log("RegistTrackSetting", False, oneTrackInfo.TrackSetting.TrackPassword)
+                                log("RegistTrackSetting", False, oneTrackInfo.TrackSetting.TrackID)
                             Else
                                 log("RegistTrackSetting", False, oneTrackInfo.TrackSetting.TrackName)
                             End If
@@ -302,7 +302,7 @@ Namespace SdkLibV345.ComSequence
                     If CMessageUtility.IsAck(resXML, m_MessageNamespace) = True Then
                         successTrack += 1
                         If isPasswordOnly Then
-                            log("RegistTrackSetting", True, oneTrackInfo.TrackSetting.TrackPassword)
+                            log("RegistTrackSetting", True, oneTrackInfo.TrackSetting.TrackID)
                         Else
                             log("RegistTrackSetting", True, oneTrackInfo.TrackSetting.TrackName)
                         End If
@@ -320,7 +320,7 @@ Namespace SdkLibV345.ComSequence
                         End If
 
                         If isPasswordOnly Then
-                            log("RegistTrackSetting", False, oneTrackInfo.TrackSetting.TrackPassword)
+                            log("RegistTrackSetting", False, oneTrackInfo.TrackSetting.TrackID)
                         Else
                             log("RegistTrackSetting", False, oneTrackInfo.TrackSetting.TrackName)
                         End If
@@ -391,7 +391,7 @@ Namespace SdkLibV345.ComSequence
                         If CMessageUtility.IsAck(resXML, m_MessageNamespace) = True Then
                             successTrack += 1
                             If isPasswordOnly Then
-                                log("RegistTrackSetting", True, oneTrackInfo.TrackSetting.TrackPassword)
+                                log("RegistTrackSetting", True, oneTrackInfo.TrackSetting.TrackID)
                             Else
                                 log("RegistTrackSetting", True, oneTrackInfo.TrackSetting.TrackName)
                             End If
@@ -409,7 +409,7 @@ Namespace SdkLibV345.ComSequence
                             End If
 
                             If isPasswordOnly Then
-                                log("RegistTrackSetting", False, oneTrackInfo.TrackSetting.TrackPassword)
+                                log("RegistTrackSetting", False, oneTrackInfo.TrackSetting.TrackID)
                             Else
                                 log("RegistTrackSetting", False, oneTrackInfo.TrackSetting.TrackName)
                             End If
