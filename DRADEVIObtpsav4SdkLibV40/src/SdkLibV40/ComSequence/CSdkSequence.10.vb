@@ -210,7 +210,7 @@ Namespace SdkLibV40.ComSequence
                         If CMessageUtility.IsAck(resXML, m_MessageNamespace) = True Then
                             successTrack += 1
                             If isPasswordOnly Then
-                                log("RegistTrackSetting", True, oneTrackInfo.TrackSetting.TrackPassword)
+                                log("RegistTrackSetting", True, oneTrackInfo.TrackSetting.TrackID)
                             Else
                                 log("RegistTrackSetting", True, oneTrackInfo.TrackSetting.TrackName)
                             End If
@@ -232,7 +232,7 @@ Namespace SdkLibV40.ComSequence
                             End If
 
                             If isPasswordOnly Then
-                                log("RegistTrackSetting", False, oneTrackInfo.TrackSetting.TrackPassword)
+                                log("RegistTrackSetting", False, oneTrackInfo.TrackSetting.TrackID)
                             Else
                                 log("RegistTrackSetting", False, oneTrackInfo.TrackSetting.TrackName)
                             End If
@@ -313,7 +313,7 @@ Namespace SdkLibV40.ComSequence
                     If CMessageUtility.IsAck(resXML, m_MessageNamespace) = True Then
                         successTrack += 1
                         If isPasswordOnly Then
-                            log("RegistTrackSetting", True, oneTrackInfo.TrackSetting.TrackPassword)
+                            log("RegistTrackSetting", True, oneTrackInfo.TrackSetting.TrackID)
                         Else
                             log("RegistTrackSetting", True, oneTrackInfo.TrackSetting.TrackName)
                         End If
@@ -331,7 +331,7 @@ Namespace SdkLibV40.ComSequence
                         End If
 
                         If isPasswordOnly Then
-                            log("RegistTrackSetting", False, oneTrackInfo.TrackSetting.TrackPassword)
+                            log("RegistTrackSetting", False, oneTrackInfo.TrackSetting.TrackID)
                         Else
                             log("RegistTrackSetting", False, oneTrackInfo.TrackSetting.TrackName)
                         End If
@@ -402,7 +402,7 @@ Namespace SdkLibV40.ComSequence
                         If CMessageUtility.IsAck(resXML, m_MessageNamespace) = True Then
                             successTrack += 1
                             If isPasswordOnly Then
-                                log("RegistTrackSetting", True, oneTrackInfo.TrackSetting.TrackPassword)
+                                log("RegistTrackSetting", True, oneTrackInfo.TrackSetting.TrackID)
                             Else
                                 log("RegistTrackSetting", True, oneTrackInfo.TrackSetting.TrackName)
                             End If
@@ -420,7 +420,7 @@ Namespace SdkLibV40.ComSequence
                             End If
 
                             If isPasswordOnly Then
-                                log("RegistTrackSetting", False, oneTrackInfo.TrackSetting.TrackPassword)
+                                log("RegistTrackSetting", False, oneTrackInfo.TrackSetting.TrackID)
                             Else
                                 log("RegistTrackSetting", False, oneTrackInfo.TrackSetting.TrackName)
                             End If
