@@ -605,7 +605,7 @@ Partial Public MustInherit Class CSdkSequence
                     If (CMessageUtility.IsAck(_RequestResponse, m_MessageNamespace)) Then
                         _Total = _Total + 1
                         If _TrackTypePasswordOnly Then
-                            log("RegistTrackSetting", True, _Item.TrackSetting.TrackPassword)
+                            log("RegistTrackSetting", True, _Item.TrackSetting.TrackID)
                         Else
                             log("RegistTrackSetting", True, _Item.TrackSetting.TrackName)
                         End If
@@ -623,7 +623,7 @@ Partial Public MustInherit Class CSdkSequence
                         End If
 
                         If _TrackTypePasswordOnly Then
-                            log("RegistTrackSetting", False, _Item.TrackSetting.TrackPassword)
+                            log("RegistTrackSetting", False, _Item.TrackSetting.TrackID)
                         Else
                             log("RegistTrackSetting", False, _Item.TrackSetting.TrackName)
                         End If
@@ -738,7 +738,7 @@ Partial Public MustInherit Class CSdkSequence
                 If (CMessageUtility.IsAck(_RequestResponse, m_MessageNamespace)) Then
                     _Total = _Total + 1
                     If _TrackTypePasswordOnly Then
-                        log("RegistTrackSetting", True, _Item.TrackSetting.TrackPassword)
+                        log("RegistTrackSetting", True, _Item.TrackSetting.TrackID)
                     Else
                         log("RegistTrackSetting", True, _Item.TrackSetting.TrackName)
                     End If
@@ -755,7 +755,7 @@ Partial Public MustInherit Class CSdkSequence
                     End If
 
                     If _TrackTypePasswordOnly Then
-                        log("RegistTrackSetting", False, _Item.TrackSetting.TrackPassword)
+                        log("RegistTrackSetting", False, _Item.TrackSetting.TrackID)
                     Else
                         log("RegistTrackSetting", False, _Item.TrackSetting.TrackName)
                     End If
@@ -871,7 +871,7 @@ Partial Public MustInherit Class CSdkSequence
                     If (CMessageUtility.IsAck(_RequestResponse, m_MessageNamespace)) Then
                         _Total = _Total + 1
                         If _TrackTypePasswordOnly Then
-                            log("RegistTrackSetting", True, _Item.TrackSetting.TrackPassword)
+                            log("RegistTrackSetting", True, _Item.TrackSetting.TrackID)
                         Else
                             log("RegistTrackSetting", True, _Item.TrackSetting.TrackName)
                         End If
@@ -888,7 +888,7 @@ Partial Public MustInherit Class CSdkSequence
                         End If
 
                         If _TrackTypePasswordOnly Then
-                            log("RegistTrackSetting", False, _Item.TrackSetting.TrackPassword)
+                            log("RegistTrackSetting", False, _Item.TrackSetting.TrackID)
                         Else
                             log("RegistTrackSetting", False, _Item.TrackSetting.TrackName)
                         End If
