@@ -201,7 +201,7 @@ Partial Public MustInherit Class CSdkSequence
                         iWriteCountOk += 1
 
                         If isPasswordOnly = True Then                               ' Track設定をID/パスで設定する場合
-                            log("RegistTrackSetting", True, targetTrack.TrackSetting.TrackPassword)   'NV_S_TRACK_SET_SUCCESS
+                            log("RegistTrackSetting", True, targetTrack.TrackSetting.TrackID)   'NV_S_TRACK_SET_SUCCESS
                         Else
                             log("RegistTrackSetting", True, targetTrack.TrackSetting.TrackName)   'NV_S_TRACK_SET_SUCCESS
                         End If
@@ -223,7 +223,7 @@ Partial Public MustInherit Class CSdkSequence
                         End Try
 
                         If isPasswordOnly = True Then                               ' Track設定をID/パスで設定する場合
-                            log("RegistTrackSetting", False, targetTrack.TrackSetting.TrackPassword)  'NV_S_TRACK_SET_FAIL
+                            log("RegistTrackSetting", False, targetTrack.TrackSetting.TrackID)  'NV_S_TRACK_SET_FAIL
                         Else
                             log("RegistTrackSetting", False, targetTrack.TrackSetting.TrackName)  'NV_S_TRACK_SET_FAIL
                         End If
@@ -344,7 +344,7 @@ Partial Public MustInherit Class CSdkSequence
                     iWriteCountOk += 1
 
                     If isPasswordOnly = True Then                               ' Track設定をID/パスで設定する場合
-                        log("RegistTrackSetting", True, targetTrack.TrackSetting.TrackPassword)   'NV_S_TRACK_SET_SUCCESS
+                        log("RegistTrackSetting", True, targetTrack.TrackSetting.TrackID)   'NV_S_TRACK_SET_SUCCESS
                     Else
                         log("RegistTrackSetting", True, targetTrack.TrackSetting.TrackName)   'NV_S_TRACK_SET_SUCCESS
                     End If
@@ -364,7 +364,7 @@ Partial Public MustInherit Class CSdkSequence
                     End Try
 
                     If isPasswordOnly = True Then                               ' Track設定をID/パスで設定する場合
-                        log("RegistTrackSetting", False, targetTrack.TrackSetting.TrackPassword)  'NV_S_TRACK_SET_FAIL
+                        log("RegistTrackSetting", False, targetTrack.TrackSetting.TrackID)  'NV_S_TRACK_SET_FAIL
                     Else
                         log("RegistTrackSetting", False, targetTrack.TrackSetting.TrackName)  'NV_S_TRACK_SET_FAIL
                     End If
@@ -474,7 +474,7 @@ Partial Public MustInherit Class CSdkSequence
                         iWriteCountOk += 1
 
                         If isPasswordOnly = True Then                               ' Track設定をID/パスで設定する場合
-                            log("RegistTrackSetting", True, targetTrack.TrackSetting.TrackPassword)   'NV_S_TRACK_SET_SUCCESS
+                            log("RegistTrackSetting", True, targetTrack.TrackSetting.TrackID)   'NV_S_TRACK_SET_SUCCESS
                         Else
                             log("RegistTrackSetting", True, targetTrack.TrackSetting.TrackName)   'NV_S_TRACK_SET_SUCCESS
                         End If
@@ -494,7 +494,7 @@ Partial Public MustInherit Class CSdkSequence
                         End Try
 
                         If isPasswordOnly = True Then                               ' Track設定をID/パスで設定する場合
-                            log("RegistTrackSetting", False, targetTrack.TrackSetting.TrackPassword)  'NV_S_TRACK_SET_FAIL
+                            log("RegistTrackSetting", False, targetTrack.TrackSetting.TrackID)  'NV_S_TRACK_SET_FAIL
                         Else
                             log("RegistTrackSetting", False, targetTrack.TrackSetting.TrackName)  'NV_S_TRACK_SET_FAIL
                         End If
