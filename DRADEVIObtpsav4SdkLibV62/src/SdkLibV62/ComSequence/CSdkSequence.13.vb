@@ -101,10 +101,10 @@ Namespace SdkLibV62.ComSequence
 
                         If CMessageUtility.IsAck(response, m_MessageNamespace) Then
                             nAckCount = nAckCount + 1
-                            ' In password-only mode the password identifies the entry, so it is
+                            ' In password-only mode the TrackID identifies the entry, so it is
                             ' written to the log in place of TrackName.
                             If onlyPasswordAuto Then
-                                log("RegistTrackSetting", True, currentTrackInfo.TrackSetting.TrackPassword)
+                                log("RegistTrackSetting", True, currentTrackInfo.TrackSetting.TrackID)
                             Else
                                 log("RegistTrackSetting", True, currentTrackInfo.TrackSetting.TrackName)
                             End If
@@ -123,7 +123,7 @@ Namespace SdkLibV62.ComSequence
                             End If
 
                             If onlyPasswordAuto Then
-                                log("RegistTrackSetting", False, currentTrackInfo.TrackSetting.TrackPassword)
+                                log("RegistTrackSetting", False, currentTrackInfo.TrackSetting.TrackID)
                             Else
                                 log("RegistTrackSetting", False, currentTrackInfo.TrackSetting.TrackName)
                             End If
@@ -224,7 +224,7 @@ Namespace SdkLibV62.ComSequence
                     If CMessageUtility.IsAck(response, m_MessageNamespace) Then
                         nAckCount = nAckCount + 1
                         If onlyPasswordAuto Then
-                            log("RegistTrackSetting", True, currentTrackInfo.TrackSetting.TrackPassword)
+                            log("RegistTrackSetting", True, currentTrackInfo.TrackSetting.TrackID)
                         Else
                             log("RegistTrackSetting", True, currentTrackInfo.TrackSetting.TrackName)
                         End If
@@ -241,7 +241,7 @@ Namespace SdkLibV62.ComSequence
                         End If
 
                         If onlyPasswordAuto Then
-                            log("RegistTrackSetting", False, currentTrackInfo.TrackSetting.TrackPassword)
+                            log("RegistTrackSetting", False, currentTrackInfo.TrackSetting.TrackID)
                         Else
                             log("RegistTrackSetting", False, currentTrackInfo.TrackSetting.TrackName)
                         End If
@@ -331,7 +331,7 @@ Namespace SdkLibV62.ComSequence
                             If onlyPasswordAuto Then
                                 ' Appended entries are logged under "RegistTrackSetting", the same
                                 ' name the other set methods use.
-                                log("RegistTrackSetting", True, currentTrackInfo.TrackSetting.TrackPassword)
+                                log("RegistTrackSetting", True, currentTrackInfo.TrackSetting.TrackID)
                             Else
                                 log("RegistTrackSetting", True, currentTrackInfo.TrackSetting.TrackName)
                             End If
@@ -348,7 +348,7 @@ Namespace SdkLibV62.ComSequence
                             End If
 
                             If onlyPasswordAuto Then
-                                log("RegistTrackSetting", False, currentTrackInfo.TrackSetting.TrackPassword)
+                                log("RegistTrackSetting", False, currentTrackInfo.TrackSetting.TrackID)
                             Else
 
                                 log("RegistTrackSetting", False, currentTrackInfo.TrackSetting.TrackName)
