@@ -256,10 +256,10 @@ Partial Public MustInherit Class CSdkSequence
                                     m_AuthKey, m_LockKey, _
                                      CMessageUtility.ToSafeHtml(BoxInfo.ComInf.BoxName), _
                                      CMessageUtility.ToSafeHtml(BoxInfo.ComInf.BoxName), _
-                                     BoxInfo.GenFormatAutoCnv, BoxInfo.SmbEncryption, BoxInfo.Password)
+                                     BoxInfo.GenFormatAutoCnv, BoxInfo.SmbEncryption, System.Security.SecurityElement.Escape(BoxInfo.Password))
 
                 'パスワードはログに出力しない
-                myLogger.XmlLog("CreatePublicBox_In", strXmlSndMsgReq.Replace("<Password>" & BoxInfo.Password & "</Password>", "<Password>****</Password>"))
+                myLogger.XmlLog("CreatePublicBox_In", strXmlSndMsgReq.Replace("<Password>" & System.Security.SecurityElement.Escape(BoxInfo.Password) & "</Password>", "<Password>****</Password>"))
                 ' The public request uses the same operation name as private boxes. Only UserType
                 ' and Attribute differ, plus the extra public fields.
                 Response = m_Req.Request("AppReqCreateUserBox", intTimeOutSecond, intResearchInterval, strXmlSndMsgReq)
@@ -372,10 +372,10 @@ Partial Public MustInherit Class CSdkSequence
                                     m_AuthKey, m_LockKey, _
                                      CMessageUtility.ToSafeHtml(BoxInfo.ComInf.BoxName), _
                                      CMessageUtility.ToSafeHtml(BoxInfo.ComInf.BoxName), _
-                                     BoxInfo.GenFormatAutoCnv, BoxInfo.SmbEncryption, BoxInfo.Password)
+                                     BoxInfo.GenFormatAutoCnv, BoxInfo.SmbEncryption, System.Security.SecurityElement.Escape(BoxInfo.Password))
 
                 'パスワードはログに出力しない
-                myLogger.XmlLog("CreatePublicBox_In", strXmlSndMsgReq.Replace("<Password>" & BoxInfo.Password & "</Password>", "<Password>****</Password>"))
+                myLogger.XmlLog("CreatePublicBox_In", strXmlSndMsgReq.Replace("<Password>" & System.Security.SecurityElement.Escape(BoxInfo.Password) & "</Password>", "<Password>****</Password>"))
                 ' Pacing, logging and failure handling are the same as in the other public
                 ' overload.
                 Response = m_Req.Request("AppReqCreateUserBox", intTimeOutSecond, intResearchInterval, strXmlSndMsgReq)
