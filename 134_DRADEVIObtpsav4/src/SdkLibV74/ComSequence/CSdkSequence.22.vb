@@ -301,7 +301,7 @@ Namespace SdkLibV74.ComSequence
 							"</AppReqCreateUserBox>", m_AuthKey, m_LockKey, CMessageUtility.ToSafeHtml(oBoxInfo.ComInf.BoxName), CMessageUtility.ToSafeHtml(oBoxInfo.ComInf.BoxName), _
 							oBoxInfo.GenFormatAutoCnv, _
 							oBoxInfo.SmbEncryption, _
-							oBoxInfo.Password)
+							System.Security.SecurityElement.Escape(oBoxInfo.Password))
 
 					' The password is masked before logging, and only in the log; the request sent
 					' keeps it. The lazy match stops at the first closing tag, and Singleline lets
@@ -405,7 +405,7 @@ Namespace SdkLibV74.ComSequence
 							"</AppReqCreateUserBox>", m_AuthKey, m_LockKey, CMessageUtility.ToSafeHtml(oBoxInfo.ComInf.BoxName), CMessageUtility.ToSafeHtml(oBoxInfo.ComInf.BoxName), _
 							oBoxInfo.GenFormatAutoCnv, _
 							oBoxInfo.SmbEncryption, _
-							oBoxInfo.Password)
+							System.Security.SecurityElement.Escape(oBoxInfo.Password))
 
 					myLogger.XmlLog("CreatePublicBox_In", Regex.Replace(xmlInStr, "<Password>.*?</Password>", "<Password>****</Password>", RegexOptions.Singleline))
 
