@@ -329,12 +329,12 @@ Partial Public MustInherit Class CSdkSequence
                                             "<Password>{6}</Password>" +
                                             "</BoxInfo>" +
                                             "</AppReqCreateUserBox>",
-                                         m_AuthKey, m_LockKey, CMessageUtility.ToSafeHtml(BoxList.ComInf.BoxName), CMessageUtility.ToSafeHtml(BoxList.ComInf.BoxName), BoxList.GenFormatAutoCnv, BoxList.SmbEncryption, BoxList.Password)
+                                         m_AuthKey, m_LockKey, CMessageUtility.ToSafeHtml(BoxList.ComInf.BoxName), CMessageUtility.ToSafeHtml(BoxList.ComInf.BoxName), BoxList.GenFormatAutoCnv, BoxList.SmbEncryption, System.Security.SecurityElement.Escape(BoxList.Password))
 
                 ' The password is masked by replacing the exact text inserted by String.Format
                 ' above. If the password is ever encoded differently in the request, this Replace
                 ' must match that encoding or the clear password reaches the log.
-                myLogger.XmlLog("CreatePublicBox_In", _request.Replace("<Password>" & BoxList.Password & "</Password>", "<Password>****</Password>"))
+                myLogger.XmlLog("CreatePublicBox_In", _request.Replace("<Password>" & System.Security.SecurityElement.Escape(BoxList.Password) & "</Password>", "<Password>****</Password>"))
                 _response = m_Req.Request("AppReqCreateUserBox", ICount, _Timeout, _request)
                 myLogger.XmlLog("CreatePublicBox_Out", _response)
                 m_Response = _response
@@ -438,12 +438,12 @@ Partial Public MustInherit Class CSdkSequence
                                             "<Password>{6}</Password>" +
                                             "</BoxInfo>" +
                                             "</AppReqCreateUserBox>",
-                                         m_AuthKey, m_LockKey, CMessageUtility.ToSafeHtml(BoxList.ComInf.BoxName), CMessageUtility.ToSafeHtml(BoxList.ComInf.BoxName), BoxList.GenFormatAutoCnv, BoxList.SmbEncryption, BoxList.Password)
+                                         m_AuthKey, m_LockKey, CMessageUtility.ToSafeHtml(BoxList.ComInf.BoxName), CMessageUtility.ToSafeHtml(BoxList.ComInf.BoxName), BoxList.GenFormatAutoCnv, BoxList.SmbEncryption, System.Security.SecurityElement.Escape(BoxList.Password))
 
                 ' The password is masked by replacing the exact text inserted by String.Format
                 ' above. If the password is ever encoded differently in the request, this Replace
                 ' must match that encoding or the clear password reaches the log.
-                myLogger.XmlLog("CreatePublicBox_In", _request.Replace("<Password>" & BoxList.Password & "</Password>", "<Password>****</Password>"))
+                myLogger.XmlLog("CreatePublicBox_In", _request.Replace("<Password>" & System.Security.SecurityElement.Escape(BoxList.Password) & "</Password>", "<Password>****</Password>"))
                 _response = m_Req.Request("AppReqCreateUserBox", ICount, _Timeout, _request)
                 myLogger.XmlLog("CreatePublicBox_Out", _response)
                 m_Response = _response
