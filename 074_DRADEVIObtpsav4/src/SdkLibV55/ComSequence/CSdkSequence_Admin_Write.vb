@@ -101,7 +101,7 @@ Partial Public MustInherit Class CSdkSequence
         Dim sRequestType2 As Integer = 0    'この要求はデバイスに負荷がかかる処理ではない(何らかのパラメータ反映時に必要)
 
         ' A Nothing here skips the call with True before any request is built.
-        If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.SystemPermanentSetting Is Nothing Then
+        If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel Is Nothing Then
             Return True
         End If
 
