@@ -116,7 +116,7 @@ Namespace SdkLibV521.ComSequence
 			Dim TimeoutValue As Integer = 0
 			Dim MillisecondsTimeoutValue As Integer = 0
 
-			If (Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.SystemPermanentSetting Is Nothing) Then
+			If (Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel Is Nothing) Then
 
 				Return True
 
