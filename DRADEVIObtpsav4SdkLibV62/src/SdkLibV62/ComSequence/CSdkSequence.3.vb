@@ -79,7 +79,7 @@ Namespace SdkLibV62.ComSequence
             'Sdk_Devices_管理者設定_Write_パネル設定-Fault.xml
             Dim unyouMode As Integer = 0
             Dim rfu1 As Integer = 0
-            If (m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.SystemPermanentSetting Is Nothing) Then
+            If (m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel Is Nothing) Then
                 Return True
             End If
 
