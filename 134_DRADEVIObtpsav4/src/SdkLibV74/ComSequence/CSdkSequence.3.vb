@@ -244,7 +244,7 @@ Namespace SdkLibV74.ComSequence
         ''' </summary>
         Public Function WritePanelSetting() As Boolean
             ' 書き込むパーマネントデータが無ければ、正常な動きと見なす
-            If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.SystemPermanentSetting Is Nothing Then
+            If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel Is Nothing Then
                 Return True
             End If
 
