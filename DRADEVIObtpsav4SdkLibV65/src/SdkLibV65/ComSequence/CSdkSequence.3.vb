@@ -78,7 +78,7 @@ Partial Public MustInherit Class CSdkSequence
         Dim AttachCount As Integer = 0
 
         ' An absent section means nothing is sent and the step reports success.
-        If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.SystemPermanentSetting Is Nothing Then
+        If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel Is Nothing Then
             Return True
         End If
 
