@@ -71,7 +71,7 @@ Namespace SdkLibV54.ComSequence
         Public Function WritePanelSetting() As Boolean
             Dim ScockTimeout As Integer = 0
             Dim httpTimeout As Integer = 0
-            If Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.SystemPermanentSetting Is Nothing Then
+            If Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel Is Nothing Then
                 Return True
             End If
             Try
