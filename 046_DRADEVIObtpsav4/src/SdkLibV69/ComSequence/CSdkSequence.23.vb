@@ -65,11 +65,11 @@ Namespace SdkLibV69.ComSequence
                     UserInfo = _UserInfoCollection(i)
                     tmpTaskString = ""
 
-                    ' The type chosen for the previous user is passed in together with this user's
+                    ' The device's type is passed in together with this user's
                     ' own AuthDataType.
-                    AuthDataType = ConvertAuthDataType(AuthDataType, UserInfo.UserAuthData.AuthDataType)
+                    Dim userAuthDataType As CAuthDeviceSetting.AuthDataTypeEnum = ConvertAuthDataType(AuthDataType, UserInfo.UserAuthData.AuthDataType)
 
-                    Select Case AuthDataType
+                    Select Case userAuthDataType
                         Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             tmpTaskString = "BiometricAuth"
                             CardType = ""
@@ -191,7 +191,7 @@ Namespace SdkLibV69.ComSequence
                     End If
 
                     Request = String.Format("<AppReqSetUserAuthData><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><AuthNo>{2}</AuthNo><DeviceAuthMethod>{3}</DeviceAuthMethod><CardType>{4}</CardType><BiometricAuthDeviceType>{5}</BiometricAuthDeviceType><AuthDataArea>{6}</AuthDataArea><AuthDataSize>{7}</AuthDataSize></AppReqSetUserAuthData>", m_AuthKey, m_LockKey, UserInfo.AuthUserSetting.AuthNo, tmpTaskString, CardType, BioAuthType, UserInfo.UserAuthData.AuthDataArea, DataSize)
-                    If AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
+                    If userAuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                         ' For a biometric entry CardType is "", so the request holds an empty
                         ' CardType element. It is removed so the request carries no card type at
                         ' all.
