@@ -179,9 +179,8 @@ Namespace SdkLibV422.ComSequence
 						If userdev Is Nothing Then
 							Continue For
 						End If
-						' The converted type is kept and passed back in for the next user, so each
-						' user's result depends on the users before it.
-						paramAuthDataType = ConvertAuthDataType(paramAuthDataType, userdev.UserAuthData.AuthDataType)
+						' Each user is converted from the device's type (GetAuthDataType), not from the user before.
+						paramAuthDataType = ConvertAuthDataType(GetAuthDataType(), userdev.UserAuthData.AuthDataType)
 						' Only BIO maps to biometric, and the listed card and external ID types
 						' map to card. Any other type leaves authMethod empty and the user is
 						' skipped.

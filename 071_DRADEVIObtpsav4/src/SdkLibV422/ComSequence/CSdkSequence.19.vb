@@ -67,7 +67,7 @@ Namespace SdkLibV422.ComSequence
                     ' The result depends only on the user's own data type, and the value from
                     ' GetAuthDataType is replaced on every pass. An unmapped type gives Not_Entry,
                     ' which leaves authDataType empty so the user is skipped.
-                    deviceType = ConvertAuthDataType(deviceType, o.UserAuthData.AuthDataType)
+                    deviceType = ConvertAuthDataType(GetAuthDataType(), o.UserAuthData.AuthDataType)
                     Select Case deviceType
                         Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             authDataType = "BiometricAuth"
