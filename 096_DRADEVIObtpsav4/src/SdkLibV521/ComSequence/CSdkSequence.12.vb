@@ -401,10 +401,8 @@ Namespace SdkLibV521.ComSequence
                 If deviceConfig Is Nothing Then
                     Continue For
                 End If
-                ' DeviceType is both the input and the result of ConvertAuthDataType, so the value
-                ' worked out for one user is carried into the call for the next user rather than
-                ' restarting from GetAuthDataType.
-                DeviceType = ConvertAuthDataType(DeviceType, deviceConfig.UserAuthData.AuthDataType)
+                ' Each user is converted from the device's type (GetAuthDataType), not from the user before.
+                DeviceType = ConvertAuthDataType(GetAuthDataType(), deviceConfig.UserAuthData.AuthDataType)
 
                 ' Biometric maps to BiometricAuth and every card combination maps to CardAuth. Any
                 ' other type leaves the method empty, and the user is skipped below.

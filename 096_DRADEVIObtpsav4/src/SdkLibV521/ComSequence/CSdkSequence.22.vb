@@ -508,7 +508,7 @@ Partial Public MustInherit Class CSdkSequence
 
                 ' _DeviceType is fed back in as the device type on the next pass. Once any user
                 ' maps to BIOMETRIC, every later user in this call is also treated as BIOMETRIC.
-                _DeviceType = ConvertAuthDataType(_DeviceType, _UserInfo.UserAuthData.AuthDataType)
+                _DeviceType = ConvertAuthDataType(GetAuthDataType(), _UserInfo.UserAuthData.AuthDataType)
 
                 Select Case _DeviceType
                     Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BIOMETRIC
