@@ -619,7 +619,7 @@ Partial Public MustInherit Class CSdkSequence
                     Continue For
                 End If
                 ' B.01・B.02の認証方法の定数が異なる場合の対応
-                authDataType = ConvertAuthDataType(authDataType, userInfoB01.UserAuthData.AuthDataType)
+                authDataType = ConvertAuthDataType(GetAuthDataType(), userInfoB01.UserAuthData.AuthDataType)
 
                 Select Case authDataType
                     Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric

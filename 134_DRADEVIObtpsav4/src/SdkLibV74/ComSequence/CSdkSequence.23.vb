@@ -75,7 +75,7 @@ Namespace SdkLibV74.ComSequence
                     ActionType = ""
                     ' The converted type is kept for later users, so the user order can change the
                     ' result.
-                    AuthenticationType = ConvertAuthDataType(AuthenticationType, AuthUser.UserAuthData.AuthDataType)
+                    AuthenticationType = ConvertAuthDataType(GetAuthDataType(), AuthUser.UserAuthData.AuthDataType)
                     Select Case AuthenticationType
                         Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             ActionType = BioAuth

@@ -465,7 +465,7 @@ Partial Public MustInherit Class CSdkSequence
                 attachFileName = ""
 
                 'AuthDataTypeを変換する。
-                kindOfAuth = ConvertAuthDataType(kindOfAuth, _userInfo.UserAuthData.AuthDataType)
+                kindOfAuth = ConvertAuthDataType(GetAuthDataTypeVLAN(), _userInfo.UserAuthData.AuthDataType)
 
                 Select Case kindOfAuth
                     Case DataObjectV74.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric

@@ -363,10 +363,8 @@ Partial Public MustInherit Class CSdkSequence
                     Continue For
                 End If
 
-                ' The first argument is the type left by the previous user in this loop, starting
-                ' from GetAuthDataTypeVLAN() for the first user, so each result feeds the next
-                ' conversion.
-                device_auth_type = ConvertAuthDataType(device_auth_type, board_userinfo.UserAuthData.AuthDataType)
+                ' Each user is converted from the device's type (GetAuthDataTypeVLAN), not from the user before.
+                device_auth_type = ConvertAuthDataType(GetAuthDataTypeVLAN(), board_userinfo.UserAuthData.AuthDataType)
 
                 ' Only Finger1 maps to BiometricAuth, and the listed card and other types map to
                 ' CardAuth. Any other type leaves userType empty and the user is skipped.
