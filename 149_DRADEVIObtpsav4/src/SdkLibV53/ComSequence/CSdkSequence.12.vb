@@ -405,10 +405,8 @@ Partial Public MustInherit Class CSdkSequence
                 _user = Me.m_targetDevice.DeviceDataB01.Authentication.UserCollection.ItemByAuthNo(authNo)
 
                 If _user Is Nothing Then Continue For
-                ' Each call gets the previous user's converted type as input, not the device value
-                ' from GetAuthDataType. This means a user's result can depend on the users before
-                ' it.
-                convertedAuthDataType = ConvertAuthDataType(convertedAuthDataType, _user.UserAuthData.AuthDataType)
+                ' Each user is converted from the device's type (GetAuthDataType), not from the user before.
+                convertedAuthDataType = ConvertAuthDataType(GetAuthDataType(), _user.UserAuthData.AuthDataType)
 
                 ' BiometricAuth maps to "BiometricAuth" and the listed card types map to
                 ' "CardAuth". Any other type leaves the method empty, and no delete is sent for

@@ -84,9 +84,8 @@ Namespace SdkLibV53.ComSequence
                     userInfo = _UserInfoCollection.Item(loopCount)
                     Dim authtype As String = ""
 
-                    ' The type converted for one user becomes the input for the next user's
-                    ' conversion, so only the first user starts from GetAuthDataType.
-                    AuthDataTypeEnum = ConvertAuthDataType(AuthDataTypeEnum, userInfo.UserAuthData.AuthDataType)
+                    ' Each user is converted from the device's type (GetAuthDataType), not from the user before.
+                    AuthDataTypeEnum = ConvertAuthDataType(Me.GetAuthDataType(), userInfo.UserAuthData.AuthDataType)
 
                     Select Case AuthDataTypeEnum
                         Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
