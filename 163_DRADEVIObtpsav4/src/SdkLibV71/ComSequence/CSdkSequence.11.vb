@@ -633,10 +633,8 @@ Namespace SdkLibV71.ComSequence
 
                         If targetuserFromB01 IsNot Nothing Then
 
-                            ' AuthDataType is not reset per user. Each conversion starts from the
-                            ' previous user's result, and only the first user starts from
-                            ' GetAuthDataType().
-                            AuthDataType = ConvertAuthDataType(AuthDataType, targetuserFromB01.UserAuthData.AuthDataType)
+                            ' Each user is converted from the device's type (GetAuthDataType), not from the user before.
+                            AuthDataType = ConvertAuthDataType(GetAuthDataType(), targetuserFromB01.UserAuthData.AuthDataType)
 
                             Select Case AuthDataType
 

@@ -61,10 +61,8 @@ Namespace SdkLibV71.ComSequence
                 For i As Integer = 0 To _UserInfoCollection.Count - 1
                     userInfo = _UserInfoCollection.Item(i)
                     authMode = ""
-                    ' ConvertAuthDataType gets the previous user's result as its first argument,
-                    ' so each user's type is worked out from the one before, starting from the
-                    ' device's type.
-                    authMethod = ConvertAuthDataType(authMethod, userInfo.UserAuthData.AuthDataType)
+                    ' Each user is converted from the device's type (GetAuthDataType), not from the user before.
+                    authMethod = ConvertAuthDataType(GetAuthDataType(), userInfo.UserAuthData.AuthDataType)
                     Select Case authMethod
                         Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             authMode = "BiometricAuth"

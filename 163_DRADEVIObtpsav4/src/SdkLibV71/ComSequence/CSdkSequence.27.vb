@@ -571,7 +571,7 @@ Namespace SdkLibV71.ComSequence
                     sAuthType = ""
 
                     'サーバーから取得したドライバーVLAN設定の認証機能で登録するデータ種類を変換する
-                    AuthDType = ConvertAuthDataType(AuthDType, WwwAuth.UserAuthData.AuthDataType)
+                    AuthDType = ConvertAuthDataType(GetAuthDataTypeVLAN(), WwwAuth.UserAuthData.AuthDataType)
 
                     Select Case AuthDType
 

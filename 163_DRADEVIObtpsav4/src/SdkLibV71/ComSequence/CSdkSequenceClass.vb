@@ -322,10 +322,8 @@ Namespace SdkLibV71.ComSequence
                         Dim dev_user As DataObjectV71.Device.UserAuth.CUserInfo = Me.m_targetDevice.DeviceDataB01VLAN.Authentication.UserCollection.ItemByAuthNo(AuthNo)
 
                         If dev_user IsNot Nothing Then
-                            ' The converted type is written back into DeviceAuthDataType. Each
-                            ' later user is therefore converted from the value the previous
-                            ' matched user left, not from the GetAuthDataTypeVLAN result.
-                            DeviceAuthDataType = ConvertAuthDataType(DeviceAuthDataType, dev_user.UserAuthData.AuthDataType)
+                            ' Each user is converted from the device's type (GetAuthDataTypeVLAN), not from the user before.
+                            DeviceAuthDataType = ConvertAuthDataType(GetAuthDataTypeVLAN(), dev_user.UserAuthData.AuthDataType)
 
                             ' BiometricAuthorize is the only type sent as BiometricAuth. Every
                             ' card, password and PIN type listed here is sent as CardAuth. A type
