@@ -392,10 +392,8 @@ Namespace SdkLibV41.ComSequence
                         Continue For
                     End If
 
-                    ' The result of each conversion feeds the next iteration, because
-                    ' _AuthDataType is passed back in. The device-wide value from GetAuthDataType
-                    ' is only the starting input for the first user that reaches this line.
-                    _AuthDataType = ConvertAuthDataType(_AuthDataType, cUserinfo_.UserAuthData.AuthDataType)
+                    ' Each user is converted from the device's type (GetAuthDataType), not from the user before.
+                    _AuthDataType = ConvertAuthDataType(GetAuthDataType(), cUserinfo_.UserAuthData.AuthDataType)
 
                     ' Biometrics maps to BiometricAuth, and every other listed type maps to
                     ' CardAuth. Any unlisted type leaves DeviceAuthMethod empty.

@@ -469,7 +469,7 @@ Partial Public MustInherit Class CSdkSequence
                 ' The type is replaced by one mapped from this user's own data type. A type with
                 ' no mapping comes back Unknown, matches no Case below, leaves the method empty,
                 ' and the user is skipped.
-                myAuthDeviceType = ConvertAuthDataType(myAuthDeviceType, myUserInfo.UserAuthData.AuthDataType)
+                myAuthDeviceType = ConvertAuthDataType(GetAuthDataType(), myUserInfo.UserAuthData.AuthDataType)
 
                 Select Case myAuthDeviceType
                     Case DataObjectV41.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
