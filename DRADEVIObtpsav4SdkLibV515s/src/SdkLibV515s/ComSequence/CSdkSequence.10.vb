@@ -380,10 +380,8 @@ Namespace SdkLibV515s.ComSequence
                         Continue For
                     End If
 
-                    ' AuthType is overwritten here. From the second user on, ConvertAuthDataType
-                    ' receives the previous user's converted type instead of the value read from
-                    ' GetAuthDataType.
-                    AuthType = ConvertAuthDataType(AuthType, bioUser.UserAuthData.AuthDataType)
+                    ' Each user is converted from the device's type (GetAuthDataType), not from the user before.
+                    AuthType = ConvertAuthDataType(GetAuthDataType(), bioUser.UserAuthData.AuthDataType)
 
                     ' BiometricAuth maps to the vein method "BiometricAuth". Every card-based
                     ' type, BiometricCardAuth included, maps to "CardAuth". Any other value leaves

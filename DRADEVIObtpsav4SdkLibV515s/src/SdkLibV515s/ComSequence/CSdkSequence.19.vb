@@ -429,10 +429,8 @@ Partial Public MustInherit Class CSdkSequence
 
                 'デバイスに設定すべきデータ種別を算出
                 strAuthKey = ""
-                ' The result is stored back into oAuthDataType and passed in as the device type
-                ' for the next user. Once any user resolves to BioAuth, every later user in this
-                ' call is also written as biometric, whatever their own type.
-                oAuthDataType = ConvertAuthDataType(oAuthDataType, oUserInfo.UserAuthData.AuthDataType)
+                ' Each user is converted from the device's type (GetAuthDataType), not from the user before.
+                oAuthDataType = ConvertAuthDataType(GetAuthDataType(), oUserInfo.UserAuthData.AuthDataType)
 
                 Select Case oAuthDataType
                     Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
