@@ -59,7 +59,7 @@ Namespace SdkLibV613.ComSequence
                     ' The converted type is stored back into AuthDataType, so the next entry's
                     ' conversion starts from this entry's result rather than from the
                     ' GetAuthDataType() value.
-                    AuthDataType = ConvertAuthDataType(AuthDataType, uiDst.UserAuthData.AuthDataType)
+                    AuthDataType = ConvertAuthDataType(GetAuthDataType(), uiDst.UserAuthData.AuthDataType)
 
                     ' Biometric maps to BiometricAuth and every card variant maps to CardAuth. Any
                     ' other type leaves the method empty, and the entry is skipped below.

@@ -122,10 +122,8 @@ Namespace SdkLibV613.ComSequence
                     targetUserInfo = _UserInfoCollection(i)
                     uric = ""
 
-                    ' The first argument is the type resolved for the previous user, not the
-                    ' device default from GetAuthDataType. Each user's conversion therefore starts
-                    ' from whatever the user before resolved to.
-                    AuthDataType = ConvertAuthDataType(AuthDataType, targetUserInfo.UserAuthData.AuthDataType)
+                    ' Each user is converted from the device's type (GetAuthDataType), not from the user before.
+                    AuthDataType = ConvertAuthDataType(GetAuthDataType(), targetUserInfo.UserAuthData.AuthDataType)
 
                     Select Case AuthDataType
                         Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
