@@ -79,7 +79,7 @@ Namespace SdkLibV62.ComSequence
                     End If
                     ''★3.19対応
                     ''バージョンアップに伴う操作ではUserAuthDataタイプ. Typeが 4(USBKey)の値で送信し、それ以外で「-21023:パラメータエラー」
-                    _AuthDataType = ConvertAuthDataType(_AuthDataType, deviceUserInfo.UserAuthData.AuthDataType)
+                    _AuthDataType = ConvertAuthDataType(GetAuthDataType(), deviceUserInfo.UserAuthData.AuthDataType)
                     ' Only BiometricAuth maps to "BiometricAuth". Every card-like type, UsbKey
                     ' included, is sent as "CardAuth". Any type not listed leaves authDownMethod
                     ' empty, and that user is skipped below.

@@ -266,7 +266,7 @@ Namespace SdkLibV62.ComSequence
                     uInfo = _UserInfoCollection.Item(i)
                     authDeviceMethod = ""
                     '生体認証の種別を閾値以下にする    
-                    auth = ConvertAuthDataType(auth, uInfo.UserAuthData.AuthDataType)
+                    auth = ConvertAuthDataType(GetAuthDataType(), uInfo.UserAuthData.AuthDataType)
                     Select Case auth
                         ' The converted type NoneBioAuth is sent as BiometricAuth. The header name
                         ' comes from GetBioAuthType instead of the default "Au102", and the card
