@@ -58,10 +58,8 @@ Namespace SdkLibV65.ComSequence
                 For index As Integer = 0 To _UserInfoCollection.Count - 1
                     _UserInfo = _UserInfoCollection.Item(index)
                     _DeviceAuthMethod = ""
-                    ' The converted type is passed back in as the starting value for the next
-                    ' user, so each user's result can depend on the users before it, not only on
-                    ' GetAuthDataType.
-                    _authDataType = ConvertAuthDataType(_authDataType, _UserInfo.UserAuthData.AuthDataType)
+                    ' Each user is converted from the device's type (GetAuthDataType), not from the user before.
+                    _authDataType = ConvertAuthDataType(GetAuthDataType(), _UserInfo.UserAuthData.AuthDataType)
                     Select Case _authDataType
                         Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             _DeviceAuthMethod = "BiometricAuth"
