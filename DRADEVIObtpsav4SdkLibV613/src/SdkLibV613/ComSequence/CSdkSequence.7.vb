@@ -77,8 +77,11 @@ Partial Public MustInherit Class CSdkSequence
                                 log("GetUserAuthData", True, .AuthUserSetting.AuthNo)
                                 CMessageUtility.SetAuthData(retXml, m_MessageNamespace, targetAttach, m_targetDevice.DeviceDataB02.Authentication.UserCollection(i))
                             Else
-                                m_Fault = CMessageUtility.GetFault(retXml, m_MessageNamespace)
-                                GetOpenApiError()
+                                Try
+                                    m_Fault = CMessageUtility.GetFault(retXml, m_MessageNamespace)
+                                    GetOpenApiError()
+                                Catch exFault As Exception
+                                End Try
                                 log("GetUserAuthData", False)
                                 Return False
                             End If
@@ -156,8 +159,11 @@ Partial Public MustInherit Class CSdkSequence
                                 log("GetUserAuthData", True, .AuthUserSetting.AuthNo)
                                 CMessageUtility.SetAuthData(retXml, m_MessageNamespace, targetAttach, m_targetDevice.DeviceDataB02.Authentication.UserCollection(i))
                             Else
-                                m_Fault = CMessageUtility.GetFault(retXml, m_MessageNamespace)
-                                GetOpenApiError()
+                                Try
+                                    m_Fault = CMessageUtility.GetFault(retXml, m_MessageNamespace)
+                                    GetOpenApiError()
+                                Catch exFault As Exception
+                                End Try
                                 log("GetUserAuthData", False)
                                 Return False
                             End If
