@@ -106,6 +106,8 @@ Namespace SdkLibV422.ComSequence
                             Exit For
                         End If
                     Else
+                        m_Fault = CMessageUtility.GetFault(out, m_MessageNamespace)
+                        GetOpenApiError()
                         Return False
                     End If
                 Next
