@@ -170,6 +170,8 @@ Namespace SdkLibV55.ComSequence
                             Exit For
                         End If
                     Else
+                        m_Fault = CMessageUtility.GetFault(resXML, m_MessageNamespace)
+                        GetOpenApiError()
                         Return False
                     End If
                 Next
