@@ -112,6 +112,8 @@ Namespace SdkLibV521.ComSequence
                         End If
                     Else
 
+                        m_Fault = Utility.CMessageUtility.GetFault(res, m_MessageNamespace)
+                        GetOpenApiError()
                         Return False
 
 
