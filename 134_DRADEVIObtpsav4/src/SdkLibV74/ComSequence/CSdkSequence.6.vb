@@ -512,6 +512,8 @@ Namespace SdkLibV74.ComSequence
 						End If
 					Else
 						' データの取得に失敗した場合
+						m_Fault = CMessageUtility.GetFault(response, m_MessageNamespace)
+						Me.GetOpenApiError()
 						Return False
 					End If
 				Next
