@@ -168,8 +168,8 @@ Partial Public MustInherit Class CSdkSequence
                         Exit For
                     End If
                 Else
-                    ' A Nack here returns False without storing m_Fault or calling
-                    ' GetOpenApiError, unlike the Scan loop.
+                    m_Fault = CMessageUtility.GetFault(xmlResGroupAbbr, m_MessageNamespace)
+                    GetOpenApiError()
                     Return False
                 End If
             Next
