@@ -443,6 +443,8 @@ Namespace SdkLibV71.ComSequence
                             Exit Do
                         End If
                     Else
+                        m_Fault = CMessageUtility.GetFault(Response, m_MessageNamespace)
+                        GetOpenApiError()
                         Return False
                     End If
                     iresp = iresp + 1
