@@ -610,6 +610,8 @@ Namespace SdkLibV345.ComSequence
 
                     Else
                         'Fault
+                        m_Fault = CMessageUtility.GetFault(ResBody, m_MessageNamespace)
+                        GetOpenApiError()
                         Return False
                     End If
 
