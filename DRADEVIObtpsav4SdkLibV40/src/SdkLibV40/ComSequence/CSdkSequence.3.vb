@@ -627,6 +627,8 @@ Namespace SdkLibV40.ComSequence
 
                     Else
                         'Fault
+                        m_Fault = CMessageUtility.GetFault(ResBody, m_MessageNamespace)
+                        GetOpenApiError()
                         Return False
                     End If
 
