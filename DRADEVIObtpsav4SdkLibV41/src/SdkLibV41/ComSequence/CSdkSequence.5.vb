@@ -348,6 +348,8 @@ Namespace SdkLibV41.ComSequence
                             Exit For
                         End If
                     Else
+                        Me.m_Fault = CMessageUtility.GetFault(wStrOut, Me.m_MessageNamespace)
+                        Me.GetOpenApiError()
                         Return False
                     End If
                 Next
