@@ -140,6 +140,8 @@ Namespace SdkLibV515s.ComSequence
 
                     Else
                         'Fault
+                        m_Fault = CMessageUtility.GetFault(resMsg, m_MessageNamespace)
+                        GetOpenApiError()
                         Return False
                     End If
                 Next
