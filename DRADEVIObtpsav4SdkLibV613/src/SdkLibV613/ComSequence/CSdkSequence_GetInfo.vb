@@ -337,6 +337,8 @@ Namespace SdkLibV613.ComSequence
                         maxValue = CMessageUtility.SetGroupAbbrList(strRet, m_MessageNamespace, m_targetDevice.DeviceDataB02.Address.GroupAbbrCollection)
                         If maxValue < getNum Then Exit For
                     Else
+                        m_Fault = CMessageUtility.GetFault(strRet, m_MessageNamespace)
+                        GetOpenApiError()
                         Return False
                     End If
                 Next
