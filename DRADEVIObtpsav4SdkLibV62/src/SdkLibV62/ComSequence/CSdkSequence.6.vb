@@ -277,6 +277,8 @@ Partial Public MustInherit Class CSdkSequence
 
                 Else
                     'エラー処理
+                    Me.m_Fault = CMessageUtility.GetFault(responseXml, m_MessageNamespace)
+                    Me.GetOpenApiError()
                     Return False
                 End If
             Next
