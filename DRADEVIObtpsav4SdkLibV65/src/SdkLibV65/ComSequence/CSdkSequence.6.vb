@@ -194,9 +194,8 @@ Namespace SdkLibV65.ComSequence
                             Exit For
                         End If
                     Else
-                        ' A non-ack Fax reply returns False without setting m_Fault or calling
-                        ' GetOpenApiError, so m_Fault may describe an earlier call. Me.m_Response
-                        ' still holds this reply.
+                        m_Fault = CMessageUtility.GetFault(m_Response, Me.m_MessageNamespace)
+                        GetOpenApiError()
                         Return False
                     End If
                 Next
