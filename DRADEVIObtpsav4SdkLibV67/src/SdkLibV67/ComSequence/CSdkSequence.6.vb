@@ -398,6 +398,8 @@ Namespace SdkLibV67.ComSequence
                             Exit For
                         End If
                     Else
+                        m_Fault = CMessageUtility.GetFault(res, m_MessageNamespace)
+                        Me.GetOpenApiError()
                         Return False
                     End If
                 Next
