@@ -32,7 +32,7 @@ Public Class CDateTimeSetSequence
 
     Public Property Device() As v4.DataObjectV69.CDevice Implements IComExecutable.Device
         Get
-            ' Reads the inherited m_targetDevice. Unlike the get sequence, Execute leaves it as
+            ' Reads the inherited m_targetDevice. As in the get sequence, Execute leaves it as
             ' the caller assigned it.
             Return m_targetDevice
         End Get
