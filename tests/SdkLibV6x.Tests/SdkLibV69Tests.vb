@@ -107,4 +107,17 @@ Public Class SdkLibV69Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LocalAuthRestoreWithoutItsCountersClearsThemOnTheRestoredUsers()
+        ' As the restore wizard runs it on a device managed from its local file.
+        Dim device As New CDevice
+        device.DeviceData.Authentication.AuthSetting.AuthMode.AuthType = "Device"
+        device.DeviceData.Authentication.UserCollection.Add(New Device.UserAuth.CUserInfo)
+        Dim restore As New DRADEVIO.bt.psa.v4.SdkLibV69.ComSequence.CAuthRestoreWriteLocal(device, m_Device.Folder, m_Device.Folder, "key", False, False, False, False)
+        StandInDevice.OnUiThread(AddressOf restore.Execute)
+
+        Assert.True(restore.ExecuteResult)
+        Assert.True(restore.Device.DeviceData.Authentication.UserCollection.Cast(Of Device.UserAuth.CUserInfo)().Single().IsExecuteCounterClear)
+    End Sub
+
 End Class
