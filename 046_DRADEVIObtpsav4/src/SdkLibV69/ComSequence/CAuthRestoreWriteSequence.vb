@@ -129,6 +129,8 @@ Namespace SdkLibV69.ComSequence
             ' Device Add check
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Return
             End If
             Dim auth As CAuthentication = Nothing
 

@@ -45,6 +45,8 @@ Public Class CChangeCounterWriteSequence
 
         If m_targetDevice Is Nothing Then
             m_ExecuteResult = False
+            RaiseEvent TakEnd()
+            Return
         End If
 
         ' The result device starts as a copy of the target. On failure it is returned unchanged
