@@ -150,8 +150,8 @@ Namespace SdkLibV422.ComSequence
             ' Force Authentication Counter = True
             If Not Me.m_CanRestoreAuthCounter Then
                 ' The B02 authentication copy above is taken before these flags are set. The flags
-                ' are set on DeviceData.Authentication.
-                trAuth = m_targetDevice.DeviceData.Authentication
+                ' are set on that copy.
+                trAuth = m_targetDevice.DeviceDataB02.Authentication
                 Dim trNewUserCollection As New DataObjectV422.Device.UserAuth.CUserInfoCollection
                 Dim trUser As DataObjectV422.Device.UserAuth.CUserInfo
                 For Each trUser In trAuth.UserCollection

@@ -762,6 +762,7 @@ Namespace SdkLibV422.ComSequence
             Dim link As CTrackInfo = Nothing
             For index As Integer = 0 To userList.Count - 1
                 target = userList.Item(index)
+                link = Nothing
                 If isGoodKey(target.AuthUserSetting.TrackName) Then
                     link = trackList.ItemByTrackName(target.AuthUserSetting.TrackName)
                 ElseIf isGoodKey(target.AuthUserSetting.TrackID) AndAlso isGoodId(target.AuthUserSetting.TrackID) Then
@@ -1601,13 +1602,14 @@ SetProgramPageName:
 
                     m_CountDownValue = m_CountDownValue - 1
                     If m_CountDownValue <= 0 Then
+                        m_PackageWriteResult = False
                         Exit For
                     End If
 
                     System.Threading.Thread.Sleep(3000)
                 Next
-                ' Running out the countdown does not fail by itself here. The result is whatever
-                ' the callbacks left behind, which is True when no failure was reported.
+                ' Running out the countdown fails. Otherwise the result is whatever the callbacks
+                ' left behind, which is True when no failure was reported.
                 Return m_PackageWriteResult
             Catch ex As Exception
                 Return False
