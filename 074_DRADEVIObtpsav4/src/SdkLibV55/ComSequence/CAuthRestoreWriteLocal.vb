@@ -201,7 +201,7 @@ Public Class CAuthRestoreWriteLocal
         'バックアップファイルを今回バージョンに新たに定義した項目のみ対象デバイス情報にコピー
         m_targetDevice.DeviceDataB02.Authentication = m_targetDevice.DeviceData.Authentication.Copy()
         If Not Me.m_CanRestoreAuthCounter Then
-            With m_targetDevice.DeviceData.Authentication
+            With m_targetDevice.DeviceDataB02.Authentication
                 Dim newUserCollection As New CUserInfoCollection
                 For Each user As CUserInfo In .UserCollection
                     ' This marks the existing user object itself, and the new collection holds

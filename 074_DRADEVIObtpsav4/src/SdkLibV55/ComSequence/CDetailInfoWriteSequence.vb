@@ -777,6 +777,7 @@ Namespace SdkLibV55.ComSequence
 
                 For index As Integer = 0 To userList.Count - 1
                     user = userList.Item(index)
+                    track = Nothing
                     If isGoodKey(user.AuthUserSetting.TrackName) Then
                         track = trackList.ItemByTrackName(user.AuthUserSetting.TrackName)
                     ElseIf isGoodKey(user.AuthUserSetting.TrackID) AndAlso isGoodId(user.AuthUserSetting.TrackID) Then
@@ -1725,14 +1726,14 @@ Namespace SdkLibV55.ComSequence
                     RaiseProgressEvent(Me.m_ProgressValue)
                     Me.m_CountDownValue = Me.m_CountDownValue - 1
                     If Me.m_CountDownValue <= 0 Then
+                        Me.m_PackageWriteResult = False
                         Exit For
                     Else
                         System.Threading.Thread.Sleep(3 * 1000)
                     End If
                 Next
-                ' Here, a countdown that runs out without a last-file report is not treated as
-                ' failure; the value is whatever the reports left. WriteAuthDataByPackage returns
-                ' False in that case.
+                ' Here, as in WriteAuthDataByPackage, a countdown that runs out without a
+                ' last-file report is treated as failure.
                 Return m_PackageWriteResult
 
             Catch ex As Exception
