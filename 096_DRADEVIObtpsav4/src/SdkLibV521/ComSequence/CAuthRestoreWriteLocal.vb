@@ -290,7 +290,7 @@ Namespace SdkLibV521.ComSequence
             ' When counters are not to be kept, every user and track entry is flagged so that its
             ' login counter is cleared on restore.
             If Me.m_CanRestoreAuthCounter = False Then
-                i_Auth = m_targetDevice.DeviceData.Authentication
+                i_Auth = m_targetDevice.DeviceDataB02.Authentication
                 i_User = New V521.Device.UserAuth.CUserInfoCollection
                 Dim i_tempUser As V521.Device.UserAuth.CUserInfo
 

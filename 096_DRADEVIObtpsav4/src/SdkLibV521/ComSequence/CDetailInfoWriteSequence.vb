@@ -869,6 +869,7 @@ Box:
 
         For i As Integer = 0 To userList.Count - 1
             user = userList.Item(i)
+            track = Nothing
             If isGoodKey(user.AuthUserSetting.TrackName) Then
                 track = trackList.ItemByTrackName(user.AuthUserSetting.TrackName)
             ElseIf isGoodKey(user.AuthUserSetting.TrackID) _
@@ -1751,6 +1752,7 @@ CheckCertificate:
                 RaiseProgressEvent(Me.m_ProgressValue)
                 Me.m_CountDownValue = Me.m_CountDownValue - 1
                 If Me.m_CountDownValue <= 0 Then
+                    Me.m_PackageWriteResult = False
                     Exit For
                 End If
                 System.Threading.Thread.Sleep(3000)
