@@ -145,13 +145,13 @@ Public Class CAuthRestoreWriteLocal
         RaiseEvent NextProgress(100)
 
         ' B02 receives the authentication before the counter-clear flags below are set on
-        ' DeviceData.
+        ' it.
         m_targetDevice.DeviceDataB02.Authentication = m_targetDevice.DeviceData.Authentication.Copy()
 
         ' When counters are not restored, every user and track entry is flagged to clear its
         ' counter.
         If m_CanRestoreAuthCounter = False Then
-            With m_targetDevice.DeviceData.Authentication
+            With m_targetDevice.DeviceDataB02.Authentication
                 Dim UiUserColl As New v4.DataObjectV322.Device.UserAuth.CUserInfoCollection
                 For Each ui As v4.DataObjectV322.Device.UserAuth.CUserInfo In .UserCollection
                     ui.ExecuteCounterClear = True

@@ -769,6 +769,7 @@ Public Class CDetailInfoWriteSequence
         Dim trackData As CTrackInfo = Nothing
         For index As Integer = 0 To userList.Count - 1
             userData = userList(index)
+            trackData = Nothing
 
             '認証モードでトラック名あり
             If isGoodKey(userData.AuthUserSetting.TrackName) Then
