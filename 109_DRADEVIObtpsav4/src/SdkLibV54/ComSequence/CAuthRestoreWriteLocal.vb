@@ -274,12 +274,12 @@ Namespace SdkLibV54.ComSequence
             ' Reports 100 before the rewrite starts. Execute reported 10 just before.
             RaiseEvent NextProgress(100)
             ' Copies the DeviceData authentication into DeviceDataB02 before the counter-clear
-            ' flags below are set on DeviceData, so this copy is taken first.
+            ' flags below are set on that copy.
             m_targetDevice.DeviceDataB02.Authentication = m_targetDevice.DeviceData.Authentication.Copy
             ' Counters are cleared unless the caller asked to restore them, so the device resets
             ' each user's and card's authentication count.
             If Me.m_CanRestoreAuthCounter = False Then
-                With m_targetDevice.DeviceData.Authentication
+                With m_targetDevice.DeviceDataB02.Authentication
                     ' 認証回数クリア指示設定
 
                     MyUserInfoCollection = New Device.UserAuth.CUserInfoCollection

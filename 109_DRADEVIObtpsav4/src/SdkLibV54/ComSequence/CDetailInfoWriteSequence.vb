@@ -842,6 +842,7 @@ Namespace SdkLibV54.ComSequence
 
             For i As Integer = 0 To userList.Count - 1
                 oAuth = userList(i)
+                oTrack = Nothing
                 ' TrackName takes priority over TrackID. The ID is used only when it passes
                 ' isGoodKey and isGoodId, and it is converted with Convert.ToInt32.
                 If isGoodKey(oAuth.AuthUserSetting.TrackName) Then
@@ -1715,6 +1716,7 @@ Namespace SdkLibV54.ComSequence
                         ' the callbacks have left in it.
                         Me.m_CountDownValue = Me.m_CountDownValue - 1
                         If Me.m_CountDownValue <= 0 Then
+                            Me.m_PackageWriteResult = False
                             Exit For
                         End If
                         System.Threading.Thread.Sleep(3 * 1000)
