@@ -294,6 +294,8 @@ Namespace SdkLibV611.ComSequence
 
             If Not Me.GetDeviceInfo_SupportFunction Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Me.Logout()
+                myLogger.Close()
                 Return False
             End If
 

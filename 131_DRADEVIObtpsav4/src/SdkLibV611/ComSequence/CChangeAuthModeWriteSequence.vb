@@ -101,11 +101,14 @@ Public Class CChangeAuthModeWriteSequence
 
         If Not GetDeviceInfo_SupportFunction() Then
             LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+            Logout()
+            myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+            myLogger.Close()
             Return False
         End If
 
-        ' Failures above (connect, login, support functions) return before this Try, so they skip
-        ' the Finally block: no unlock, status read, logout or log footer. An exception inside the
+        ' Failures above (connect, login) return before this Try, so they skip the Finally
+        ' block: no unlock, status read, logout or log footer. An exception inside the
         ' Try is caught, the function returns False, and the Finally block still runs.
         Try
             'ログ-データ容量確認(残容量があるか)

@@ -140,6 +140,9 @@ Namespace SdkLibV611.ComSequence
             '機能情報取得
             If Not GetDeviceInfo_SupportFunction() Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
 
