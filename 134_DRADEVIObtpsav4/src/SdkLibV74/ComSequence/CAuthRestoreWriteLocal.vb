@@ -240,7 +240,7 @@ Public Class CAuthRestoreWriteLocal
     Public Function WriteDeviceInfo() As Boolean
 
         ' This snapshot of DeviceData authentication is taken before the counter flags below are
-        ' set on DeviceData. Those flags are applied after it.
+        ' set on it.
         Me.m_targetDevice.DeviceDataB02.Authentication = Me.m_targetDevice.DeviceData.Authentication.Copy
 
         ' 認証機能（AuthenticationManagement）を復元するかいなかを判断する。
@@ -249,7 +249,7 @@ Public Class CAuthRestoreWriteLocal
 
         If m_CanRestoreAuthCounter = False Then
             'DeviceDataB01（現在の設定）のユーザー情報
-            With Me.m_targetDevice.DeviceData.Authentication
+            With Me.m_targetDevice.DeviceDataB02.Authentication
                 Dim w_UserCollection As New Device.UserAuth.CUserInfoCollection
                 '6.2.2 ユーザ情報（基本情報）の使用バッチ動作回数の初期化
                 For Each singleUserInfo As Device.UserAuth.CUserInfo In .UserCollection
@@ -302,7 +302,7 @@ Public Class CAuthRestoreWriteLocal
 
             If m_CanRestoreAuthCounter = False Then
                 'DeviceDataB01（現在の設定）のユーザー情報
-                With Me.m_targetDevice.DeviceDataVLAN.Authentication
+                With Me.m_targetDevice.DeviceDataB02VLAN.Authentication
                     Dim w_UserCollection As New Device.UserAuth.CUserInfoCollection
                     '6.2.2 ユーザ情報（基本情報）の使用バッチ動作回数の初期化
                     For Each singleUserInfo As Device.UserAuth.CUserInfo In .UserCollection

@@ -1411,6 +1411,7 @@ Namespace SdkLibV74.ComSequence
 
 			For intCount As Integer = 0 To userList.Count - 1
 				user = userList.Item(intCount)
+				track = Nothing
 
 				If isGoodKey(user.AuthUserSetting.TrackName) Then
 					track = trackList.ItemByTrackName(user.AuthUserSetting.TrackName)
@@ -2705,6 +2706,7 @@ Namespace SdkLibV74.ComSequence
 						m_CountDownValue -= 1
 
 						If m_CountDownValue <= 0 Then
+							m_PackageWriteResult = False
 							Exit For
 						End If
 
