@@ -172,12 +172,12 @@ Namespace SdkLibV50.ComSequence
             RaiseEvent NextProgress(100)
 
             ' DeviceDataB02's Authentication is replaced from DeviceData before the counter-clear
-            ' flags below are set, so those flags are set on DeviceData's collections.
+            ' flags below are set, so those flags are set on the copy's collections.
             m_targetDevice.DeviceDataB02.Authentication = m_targetDevice.DeviceData.Authentication.Copy
 
             If m_CanRestoreAuthCounter = False Then
                 'カウンタ設定をクリア
-                With m_targetDevice.DeviceData.Authentication
+                With m_targetDevice.DeviceDataB02.Authentication
 
                     '全体情報クリア
                     tUserInfoCol = New CUserInfoCollection
