@@ -190,12 +190,12 @@ Namespace SdkLibV53.ComSequence
             RaiseEvent NextProgress(100)
 
             ' B02 takes the authentication recovered into DeviceData. The counter handling below
-            ' acts on DeviceData's collections.
+            ' acts on B02's collections.
             Me.m_targetDevice.DeviceDataB02.Authentication = Me.m_targetDevice.DeviceData.Authentication.Copy()
 
             ' Counters are cleared unless they are to be kept.
             If m_CanRestoreAuthCounter = False Then
-                With Me.m_targetDevice.DeviceData.Authentication
+                With Me.m_targetDevice.DeviceDataB02.Authentication
                     Dim tmpUserColl As New CUserInfoCollection
                     ' The same user objects are flagged and gathered. An empty collection is left
                     ' as it was.

@@ -988,6 +988,7 @@ Public Class CDetailInfoWriteSequence
 
         For index As Integer = 0 To userList.Count - 1
             objUser = userList.Item(index)
+            objTrack = Nothing
             ' TrackName takes precedence. TrackID is used only when there is no usable name and
             ' the ID passes isGoodId.
             If isGoodKey(objUser.AuthUserSetting.TrackName) Then
