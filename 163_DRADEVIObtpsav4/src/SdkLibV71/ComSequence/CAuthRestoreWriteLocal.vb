@@ -175,9 +175,9 @@ Namespace SdkLibV71.ComSequence
             m_targetDevice.DeviceDataB02.Authentication = m_targetDevice.DeviceData.Authentication.Copy()
 
             If Not m_CanRestoreAuthCounter Then
-                ' The counter-clear flags are set on the DeviceData collections, the source
-                ' DeviceDataB02 was copied from above.
-                Dim myAuth As DRADEVIO.bt.psa.v4.DataObjectV71.Device.CAuthentication = Me.m_targetDevice.DeviceData.Authentication
+                ' The counter-clear flags are set on the DeviceDataB02 collections copied from
+                ' DeviceData above.
+                Dim myAuth As DRADEVIO.bt.psa.v4.DataObjectV71.Device.CAuthentication = Me.m_targetDevice.DeviceDataB02.Authentication
 
                 'User
                 Dim userCollection As New DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CUserInfoCollection
@@ -227,7 +227,7 @@ Namespace SdkLibV71.ComSequence
                 ' VLAN track collection is left as is.
                 If Not m_CanRestoreAuthCounter Then
                     'VLAN有効&&カウンタ復元しない
-                    Dim myAuth As DRADEVIO.bt.psa.v4.DataObjectV71.Device.CAuthentication = Me.m_targetDevice.DeviceDataVLAN.Authentication
+                    Dim myAuth As DRADEVIO.bt.psa.v4.DataObjectV71.Device.CAuthentication = Me.m_targetDevice.DeviceDataB02VLAN.Authentication
 
                     'User
                     Dim userCollection As New DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CUserInfoCollection

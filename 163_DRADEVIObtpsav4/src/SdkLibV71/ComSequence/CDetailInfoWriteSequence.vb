@@ -1265,6 +1265,7 @@ Namespace SdkLibV71.ComSequence
 
             For i As Integer = 0 To userList.Count - 1
                 userInfo = userList.Item(i)
+                trackInfo = Nothing
                 If isGoodKey(userInfo.AuthUserSetting.TrackName) Then
                     trackInfo = trackList.ItemByTrackName(userInfo.AuthUserSetting.TrackName)
                 ElseIf isGoodKey(userInfo.AuthUserSetting.TrackID) AndAlso isGoodId(userInfo.AuthUserSetting.TrackID) Then
@@ -2740,6 +2741,7 @@ Namespace SdkLibV71.ComSequence
                     RaiseProgressEvent(m_ProgressValue)
                     Me.m_CountDownValue -= 1
                     If m_CountDownValue <= 0 Then
+                        m_PackageWriteResult = False
                         Exit For
                     End If
                     Threading.Thread.Sleep(3000)
