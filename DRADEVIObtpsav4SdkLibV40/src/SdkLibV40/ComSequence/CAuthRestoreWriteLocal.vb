@@ -199,10 +199,10 @@ Public Class CAuthRestoreWriteLocal
 
         ' B02 takes its copy of the authentication before any counter flags are set below.
         Me.m_targetDevice.DeviceDataB02.Authentication = Me.m_targetDevice.DeviceData.Authentication.Copy()
-        ' When counters are not restored, every user and track entry in DeviceData is flagged to
+        ' When counters are not restored, every user and track entry in DeviceDataB02 is flagged to
         ' clear its counter. CStr(True) stores the text "True".
         If Not Me.m_CanRestoreAuthCounter Then
-            With Me.m_targetDevice.DeviceData.Authentication
+            With Me.m_targetDevice.DeviceDataB02.Authentication
 
                 ' ユーザログインカウンタの初期化
                 Dim UC As New MFP.Device.UserAuth.CUserInfoCollection

@@ -719,6 +719,7 @@ Public Class CDetailInfoWriteSequence
 
         For userIndex = 0 To userList.Count - 1
             userInfo = userList(userIndex)
+            trackInfo = Nothing
             If isGoodKey(userInfo.AuthUserSetting.TrackName) Then
                 trackInfo = trackList.ItemByTrackName(userInfo.AuthUserSetting.TrackName)
             ElseIf isGoodKey(userInfo.AuthUserSetting.TrackID) AndAlso isGoodId(userInfo.AuthUserSetting.TrackID) Then
