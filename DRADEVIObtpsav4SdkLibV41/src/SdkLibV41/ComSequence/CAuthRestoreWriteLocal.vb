@@ -281,7 +281,7 @@ Namespace SdkLibV41.ComSequence
 
 
                 ' create user list
-                With m_targetDevice.DeviceData.Authentication
+                With m_targetDevice.DeviceDataB02.Authentication
 
                     newUserInfoList = New CUserInfoCollection
                     ' The same entry objects are flagged and then added, so the flag is also set

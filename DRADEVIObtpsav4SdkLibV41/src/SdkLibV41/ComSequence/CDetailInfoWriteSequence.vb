@@ -953,6 +953,7 @@ Namespace SdkLibV41.ComSequence
 
             For i As Integer = 0 To userList.Count - 1
                 _user = userList(i)
+                _track = Nothing
 
                 ' トラック名またはトラックIDからトラック情報を取得する
                 If isGoodKey(_user.AuthUserSetting.TrackName) = True Then
@@ -2070,9 +2071,8 @@ Namespace SdkLibV41.ComSequence
                     m_CountDownValue = m_CountDownValue - 1
 
                     If m_CountDownValue <= 0 Then
-                        ' Leaving on the countdown does not by itself make this path fail. The
-                        ' return value is still m_PackageWriteResult, which stays True unless a
-                        ' failing result arrived.
+                        ' Leaving on the countdown makes this path fail, as it does for users.
+                        m_PackageWriteResult = False
                         Exit For
                     End If
 
