@@ -759,6 +759,7 @@ Namespace SdkLibV515s.ComSequence
             For index As Integer = 0 To userList.Count - 1
 
                 userInfo = userList.Item(index)
+                trackInfo = Nothing
 
                 If isGoodKey(userInfo.AuthUserSetting.TrackName) Then
                     trackInfo = trackList.ItemByTrackName(userInfo.AuthUserSetting.TrackName)
@@ -1636,6 +1637,7 @@ Namespace SdkLibV515s.ComSequence
                     RaiseProgressEvent(Me.m_ProgressValue)
                     m_CountDownValue = m_CountDownValue - 1
                     If m_CountDownValue <= 0 Then
+                        m_PackageWriteResult = False
                         Exit For
                     End If
                     System.Threading.Thread.Sleep(3000)
