@@ -201,9 +201,9 @@ Namespace SdkLibV613.ComSequence
                 ' îFèÿâÒêîÇÃèëÇ´çûÇ›éwéËÇ™Ç»Ç¢èÍçáÇÕ0ÉNÉäÉAÇ∑ÇÈ
                 If m_CanRestoreAuthCounter = False Then
                     ' When counters may not be restored, every user and track entry in
-                    ' DeviceData.Authentication is flagged so its usage counter is cleared. This
+                    ' DeviceDataB02.Authentication is flagged so its usage counter is cleared. This
                     ' happens after B02 has taken its authentication from DeviceData above.
-                    With .DeviceData.Authentication
+                    With .DeviceDataB02.Authentication
                         Dim userList = New DataObjectV613.Device.UserAuth.CUserInfoCollection
                         For Each usr As DataObjectV613.Device.UserAuth.CUserInfo In .UserCollection
                             usr.ExecuteCounterClear = True

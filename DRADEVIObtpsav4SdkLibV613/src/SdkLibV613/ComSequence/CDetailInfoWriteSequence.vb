@@ -1026,6 +1026,7 @@ Public Class CDetailInfoWriteSequence
 
             For i As Integer = 0 To userList.Count - 1
                 _UserInfo = userList.Item(i)
+                _TrackInfo = Nothing
                 If Me.isGoodKey(_UserInfo.AuthUserSetting.TrackName) Then
                     _TrackInfo = trackList.ItemByTrackName(_UserInfo.AuthUserSetting.TrackName)
 
@@ -2139,6 +2140,7 @@ Public Class CDetailInfoWriteSequence
 
                 Me.m_CountDownValue -= 1
                 If Me.m_CountDownValue <= 0 Then
+                    Me.m_PackageWriteResult = False
                     Exit For
                 End If
                 System.Threading.Thread.Sleep(3000)
