@@ -236,14 +236,14 @@ Namespace SdkLibV62.ComSequence
             '認証カウンタ復元(現状、TRECEでは非サポート 2012.11.05)
             If m_CanRestoreAuthCounter = False Then
                 '全、員、ICカード
-                With m_targetDevice.DeviceData.Authentication
+                With m_targetDevice.DeviceDataB02.Authentication
                     Dim DstUserCollection As New DataObjectV62.Device.UserAuth.CUserInfoCollection
                     Dim DstTrackCollection As New DataObjectV62.Device.UserAuth.CTrackInfoCollection
                     'カウンタ書込み
                     '全員リストの取得
                     For Each objUser As DataObjectV62.Device.UserAuth.CUserInfo In .UserCollection
                         ' The counter-clear flag is set on the user object being enumerated, so it
-                        ' also changes DeviceData's own list.
+                        ' also changes DeviceDataB02's own list.
                         objUser.ExecuteCounterClear = True
                         DstUserCollection.Add(objUser)
                     Next

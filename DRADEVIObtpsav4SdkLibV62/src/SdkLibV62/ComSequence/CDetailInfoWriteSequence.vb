@@ -738,6 +738,7 @@ Namespace SdkLibV62.ComSequence
             Dim j As Integer
             For j = 0 To userList.Count - 1
                 tarUser = userList(j)
+                tarTrack = Nothing
                 '既存の紐づけのチェック
                 If (Me.isGoodKey(tarUser.AuthUserSetting.TrackName)) Then
                     tarTrack = trackList.ItemByTrackName(tarUser.AuthUserSetting.TrackName)
@@ -1612,13 +1613,14 @@ Namespace SdkLibV62.ComSequence
                     ' The countdown also drops by one each tick, but DevRptCallBack raises it back
                     ' to 50 on every status report. Only a silent device makes it reach zero.
                     If m_CountDownValue <= 0 Then
+                        m_PackageWriteResult = False
                         Exit For
                     End If
                     Threading.Thread.Sleep(3000)
                 Next
 
-                ' The result comes only from the reports collected so far. It starts True, and
-                ' each failed report ANDs False into it.
+                ' The result comes from the reports collected so far. It starts True, and each
+                ' failed report, or a countdown that runs out, makes it False.
                 Return Me.m_PackageWriteResult
 
             Catch ex As Exception
