@@ -183,7 +183,7 @@ Namespace SdkLibV65.ComSequence
          ' Counters are kept only when counter restore is allowed. Otherwise every user and track
          ' entry is marked for a counter clear.
          If Me.m_CanRestoreAuthCounter = False Then
-            With Me.m_targetDevice.DeviceData.Authentication
+            With Me.m_targetDevice.DeviceDataB02.Authentication
                RaiseUseCol = New CUserInfoCollection
                For Each userdata In .UserCollection
                   '上書き禁止のため意識的に編集している

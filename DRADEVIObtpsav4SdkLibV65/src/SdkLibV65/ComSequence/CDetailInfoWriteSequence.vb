@@ -765,6 +765,7 @@ Namespace SdkLibV65.ComSequence
 
       For index As Integer = 0 To userList.Count - 1
         aUserInfo = userList.Item(index)
+        aTrackInfo = Nothing
         ' A name link takes precedence over an ID link. The ID is used only when it passes both
         ' isGoodKey and isGoodId.
         If Me.isGoodKey(aUserInfo.AuthUserSetting.TrackName) Then
@@ -1609,7 +1610,10 @@ Namespace SdkLibV65.ComSequence
 
           Me.RaiseProgressEvent(Me.m_ProgressValue)
           Me.m_CountDownValue = Me.m_CountDownValue - 1
-          If (Me.m_CountDownValue <= 0) Then Exit For
+          If (Me.m_CountDownValue <= 0) Then
+            Me.m_PackageWriteResult = False
+            Exit For
+          End If
           System.Threading.Thread.Sleep(1000 * 3)
         Next
 
