@@ -213,12 +213,12 @@ Namespace SdkLibV67.ComSequence
             RaiseEvent NextProgress(100)
 
             ' This copy into DeviceDataB02 is made before the counter-clear loops below. Those
-            ' loops work on DeviceData.Authentication's entries, not on this copy.
+            ' loops flag this copy's entries.
             m_targetDevice.DeviceDataB02.Authentication = m_targetDevice.DeviceData.Authentication.Copy()
 
             If m_CanRestoreAuthCounter = False Then
                 'CounterClearの設定
-                With m_targetDevice.DeviceData.Authentication
+                With m_targetDevice.DeviceDataB02.Authentication
                     Dim list As New DataObjectV67.Device.UserAuth.CUserInfoCollection
                     For Each uinfo As DataObjectV67.Device.UserAuth.CUserInfo In .UserCollection
                         ' ExecuteCounterClear is a string, so CStr(True) stores the text "True".

@@ -866,6 +866,7 @@ Namespace SdkLibV67.ComSequence
 
             For i As Integer = 0 To userList.Count - 1
                 oUserInfo = userList.Item(i)
+                oTrackInfo = Nothing
                 ' A track name takes precedence over a track ID. The ID is used only when it is
                 ' present and valid.
                 If isGoodKey(oUserInfo.AuthUserSetting.TrackName) Then
@@ -1762,6 +1763,7 @@ Namespace SdkLibV67.ComSequence
                     Me.RaiseProgressEvent(Me.m_ProgressValue)
                     Me.m_CountDownValue -= 1
                     If Me.m_CountDownValue <= 0 Then
+                        Me.m_PackageWriteResult = False
                         Exit For
                     End If
                     Threading.Thread.Sleep(3 * 1000)
