@@ -209,12 +209,14 @@ Namespace SdkLibV69.ComSequence
                 Dim oContainer As CCommonBackupContainer
                 oContainer = CBackupDataFactory.CreateSystemBackupContainer(CConvertUtil.ConvertDeviceManagementInfo(Me.m_DeviceManagementInfo), Me.m_targetDevice, CBackupConst.EFunctionType.SYSTEM)
                 ' The backup is encrypted with m_CryptoKey. If saving fails, the sequence returns
-                ' before any clear or write reaches the device. From here until the backup is deleted
-                ' PATH is non-empty, so a failure in that span records this file in SuperRestoreInfo.
+                ' before any clear or write reaches the device. From the save until the backup is
+                ' deleted PATH is non-empty, so a failure in that span records this file in
+                ' SuperRestoreInfo.
                 Dim bolRet As Boolean = CBackupDataFactory.SaveWithCryptoTo(oContainer, PATH, Me.m_CryptoKey)
 
                 If Not bolRet Then
                     LastError = ESDKLIBERROR.SAVE_BACKUP_ERROR
+                    PATH = ""
                     Return False
                 End If
 

@@ -232,6 +232,7 @@ Public Class CChangeCounterWriteSequence
 
             If Not myResult Then
                 LastError = ESDKLIBERROR.SAVE_BACKUP_ERROR
+                filename = ""
                 Return False
             End If
 
@@ -389,6 +390,7 @@ Public Class CChangeCounterWriteSequence
             RaiseEvent NextProgress(100)
             ''バックアップファイルは削除してしまう
             System.IO.File.Delete(filename)
+            filename = ""
             ''認証設定はカウンター情報と一緒に書き込まれるため、最後に一度取得する
             myResult = GetAuthData()
             If Not myResult Then
