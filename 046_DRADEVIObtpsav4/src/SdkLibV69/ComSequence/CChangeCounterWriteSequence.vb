@@ -152,8 +152,10 @@ Public Class CChangeCounterWriteSequence
                 '個別エラー:ログがフルだよ？
                 ' このエラーではメッセージを表示してユーザーに通知する
                 Dim ErrorMessageBox As New CMessageBox
-                progressResume()
+                progressSuspend()
                 CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                progressResume()
+                LastError = ESDKLIBERROR.USER_CANCEL
                 Return False
             ElseIf MyLogStatus = EAuditLogStatus.NearFull Then
                 ' Nearログフルではユーザーにメッセージを出して確認だけする

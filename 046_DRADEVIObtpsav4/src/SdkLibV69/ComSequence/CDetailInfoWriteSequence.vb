@@ -222,19 +222,20 @@ Public Class CDetailInfoWriteSequence
             '監査ログの確認
             '2012.04.24 監査ログの確認ロジックを変更
             Dim LogStatus As EAuditLogStatus
-            ' A failed status query stops the run with GET_SUPPORTFUNCTION. Full stops it without
-            ' asking. NearFull asks the user and stops with USER_CANCEL on No. Both dialogs need
-            ' Parent to be set, because progressSuspend and progressResume use m_Parent.Enabled.
+            ' A failed status query stops the run with GET_SUPPORTFUNCTION. Full stops it with
+            ' USER_CANCEL without asking. NearFull asks the user and stops with USER_CANCEL on No.
+            ' Both dialogs need Parent to be set, because progressSuspend and progressResume use
+            ' m_Parent.Enabled.
             If GetAuditLogStatus(LogStatus) = False Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                 Return False
             End If
             If LogStatus = EAuditLogStatus.Full Then
                 Dim msgpm As New CMessageBox
-                ' Resume comes before the error dialog, so the parent form is enabled while the
-                ' message is shown.
-                progressResume()
+                progressSuspend()
                 CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                progressResume()
+                LastError = ESDKLIBERROR.USER_CANCEL
                 Return False
             ElseIf LogStatus = EAuditLogStatus.NearFull Then
                 Dim msgpm As New CMessageBox

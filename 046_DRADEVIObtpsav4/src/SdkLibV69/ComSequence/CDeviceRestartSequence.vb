@@ -204,6 +204,7 @@ Namespace SdkLibV69.ComSequence
                     progressSuspend()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
                     progressResume()
+                    Me.LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 End If
 
