@@ -156,6 +156,9 @@ Namespace SdkLibV422.ExecutableTask
                                 Return False
                             End If
                         End If
+                    Else
+                        LastError = ComSequence.CSdkSequence.ESDKLIBERROR.CONNECT
+                        Return False
                     End If
                 End If
 
