@@ -169,6 +169,9 @@ Namespace SdkLibV64.ExecutableTask
                             LastError = ComSequence.CSdkSequence.ESDKLIBERROR.CONNECT
                             Return False
                         End If
+                    Else
+                        LastError = ComSequence.CSdkSequence.ESDKLIBERROR.CONNECT
+                        Return False
                     End If
                 End If
 
