@@ -165,6 +165,9 @@ Namespace SdkLibV55.ExecutableTask
                             Me.LastError = CSdkSequence.ESDKLIBERROR.CONNECT
                             Return False
                         End If
+                    Else
+                        Me.LastError = CSdkSequence.ESDKLIBERROR.CONNECT
+                        Return False
                     End If
                 End If
                 ' Each connection mode must be confirmed by the operator before login. An SSL
