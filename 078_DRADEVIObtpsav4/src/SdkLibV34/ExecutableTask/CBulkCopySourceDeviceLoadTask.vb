@@ -198,6 +198,9 @@ Namespace SdkLibV34.ExecutableTask
                             Me.LastError = DRADEVIO.bt.psa.v4.SdkLibV34.ComSequence.CSdkSequence.ESDKLIBERROR.CONNECT
                             Return False
                         End If
+                    Else
+                        Me.LastError = DRADEVIO.bt.psa.v4.SdkLibV34.ComSequence.CSdkSequence.ESDKLIBERROR.CONNECT
+                        Return False
                     End If
                 End If
 
