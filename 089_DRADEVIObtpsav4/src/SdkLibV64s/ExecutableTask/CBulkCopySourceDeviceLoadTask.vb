@@ -188,6 +188,9 @@ Namespace SdkLibV64s.ExecutableTask
 							Me.LastError = ESDKLIBERROR.CONNECT
 							Return False
 						End If
+					Else
+						Me.LastError = ESDKLIBERROR.CONNECT
+						Return False
 					End If
 				End If
 
