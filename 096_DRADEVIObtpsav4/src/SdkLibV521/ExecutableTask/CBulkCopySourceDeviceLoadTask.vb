@@ -226,6 +226,9 @@ Namespace SdkLibV521.ExecutableTask
                                 Return False
                             End If
                         End If
+                    Else
+                        LastError = ESDKLIBERROR.CONNECT
+                        Return False
                     End If
                 End If
 
