@@ -181,6 +181,9 @@ Namespace SdkLibV322.ExecutableTask
                                 Exit Function
                             End If
                         End If
+                    Else
+                        LastError = ESDKLIBERROR.CONNECT
+                        Return False
                     End If
                 End If
 
