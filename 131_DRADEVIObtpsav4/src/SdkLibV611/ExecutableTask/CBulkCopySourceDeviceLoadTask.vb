@@ -197,6 +197,9 @@ Namespace SdkLibV611.ExecutableTask
                             LastError = DRADEVIO.bt.psa.v4.SdkLibV611.ComSequence.CSdkSequence.ESDKLIBERROR.CONNECT
                             Return False
                         End If
+                    Else
+                        LastError = DRADEVIO.bt.psa.v4.SdkLibV611.ComSequence.CSdkSequence.ESDKLIBERROR.CONNECT
+                        Return False
                     End If
                 End If
                 ' With SSL on, the user must answer Yes to the certificate warning, and only then
