@@ -214,6 +214,9 @@ Namespace SdkLibV50.ExecutableTask
                                 Return False
                             End If
                         End If
+                    Else
+                        MyBase.m_LastError = ESDKLIBERROR.CONNECT
+                        Return False
                     End If
                 End If
 
