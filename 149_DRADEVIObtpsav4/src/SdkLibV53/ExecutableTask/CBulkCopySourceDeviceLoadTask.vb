@@ -196,6 +196,9 @@ Namespace SdkLibV53.ExecutableTask
                             LastError = ESDKLIBERROR.CONNECT
                             Return False
                         End If
+                    Else
+                        LastError = ESDKLIBERROR.CONNECT
+                        Return False
                     End If
                 End If
 
