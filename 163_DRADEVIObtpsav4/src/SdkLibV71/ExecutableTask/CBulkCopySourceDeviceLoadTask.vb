@@ -222,7 +222,7 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits ComSequence.CSdkSequence :
                 '-----修正　接続エラーで通信設定が表示されていなかった　SDK MSP
                 Call GetLastOpenApiError()
                 ' Only a password mismatch opens the communication settings dialog for a second
-                ' connect. Other connect failures do not stop here.
+                ' connect. Other connect failures stop here and are reported as CONNECT.
                 If LastOapError_ErrorDetails.Equals(ComSequence.COapError.PasswordMismatch) Then
                     commForm = New Gui.FCommunicationSetting
                     commForm.DeviceManagementInfoData = m_DeviceManagementInfo
@@ -244,6 +244,9 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits ComSequence.CSdkSequence :
                         Me.LastError = ESDKLIBERROR.CONNECT
                         Return False
                     End If
+                Else
+                    Me.LastError = ESDKLIBERROR.CONNECT
+                    Return False
                 End If
             End If
 
