@@ -198,6 +198,9 @@ Namespace SdkLibV345.ExecutableTask
                             Me.LastError = DRADEVIO.bt.psa.v4.SdkLibV345.ComSequence.CSdkSequence.ESDKLIBERROR.CONNECT
                             Return False
                         End If
+                    Else
+                        Me.LastError = DRADEVIO.bt.psa.v4.SdkLibV345.ComSequence.CSdkSequence.ESDKLIBERROR.CONNECT
+                        Return False
                     End If
                 End If
 
