@@ -191,6 +191,9 @@ Namespace SdkLibV40.ExecutableTask
                             Me.LastError = DRADEVIO.bt.psa.v4.SdkLibV40.ComSequence.CSdkSequence.ESDKLIBERROR.CONNECT
                             Return False
                         End If
+                    Else
+                        Me.LastError = DRADEVIO.bt.psa.v4.SdkLibV40.ComSequence.CSdkSequence.ESDKLIBERROR.CONNECT
+                        Return False
                     End If
                 End If
 
