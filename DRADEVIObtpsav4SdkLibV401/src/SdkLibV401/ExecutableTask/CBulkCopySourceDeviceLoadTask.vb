@@ -191,6 +191,9 @@ Namespace SdkLibV401.ExecutableTask
                             Me.LastError = DRADEVIO.bt.psa.v4.SdkLibV401.ComSequence.CSdkSequence.ESDKLIBERROR.CONNECT
                             Return False
                         End If
+                    Else
+                        Me.LastError = DRADEVIO.bt.psa.v4.SdkLibV401.ComSequence.CSdkSequence.ESDKLIBERROR.CONNECT
+                        Return False
                     End If
                 End If
 
