@@ -184,7 +184,7 @@ Namespace SdkLibV41.ExecutableTask
                     '装置接続エラーの場合、パスワード誤りによる失敗を確認
                     GetLastOpenApiError()
                     ' Only a password mismatch leads to the dialog and a single retry. Any other
-                    ' connect failure falls through to the steps below.
+                    ' connect failure ends the load with CONNECT.
                     If LastOapError_ErrorDetails.Equals(ComSequence.COapError.PasswordMismatch) Then
                         'パスワード入力フォームを出してみる
                         Dim f As New FCommunicationSetting()
@@ -211,6 +211,9 @@ Namespace SdkLibV41.ExecutableTask
                             LastError = ESDKLIBERROR.CONNECT
                             Return False
                         End If
+                    Else
+                        LastError = ESDKLIBERROR.CONNECT
+                        Return False
                     End If
                 End If
 
