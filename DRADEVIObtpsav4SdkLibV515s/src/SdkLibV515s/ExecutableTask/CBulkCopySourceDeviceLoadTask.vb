@@ -214,6 +214,9 @@ Namespace SdkLibV515s.ExecutableTask
                                 Return False
                             End If
                         End If
+                    Else
+                        MyBase.m_LastError = ESDKLIBERROR.CONNECT
+                        Return False
                     End If
                 End If
 
