@@ -197,6 +197,9 @@ Namespace SdkLibV613.ExecutableTask
                             LastError = DRADEVIO.bt.psa.v4.SdkLibV613.ComSequence.CSdkSequence.ESDKLIBERROR.CONNECT
                             Return False
                         End If
+                    Else
+                        LastError = DRADEVIO.bt.psa.v4.SdkLibV613.ComSequence.CSdkSequence.ESDKLIBERROR.CONNECT
+                        Return False
                     End If
                 End If
                 ' With SSL on, the user must answer Yes to the certificate warning, and only then
