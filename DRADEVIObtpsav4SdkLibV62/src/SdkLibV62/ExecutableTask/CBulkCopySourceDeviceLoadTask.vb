@@ -241,8 +241,7 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits CSdkSequence : Implements 
             '接続する
             If Not (Connect(m_DeviceManagementInfo)) Then
                 ' Only PasswordMismatch gets a retry with new credentials. Any other connect
-                ' failure does not leave the Try here, and the SSL prompt and login below still
-                ' run.
+                ' failure ends the load with CONNECT.
                 GetLastOpenApiError()
                 If Me.LastOapError_ErrorDetails.Equals(COapError.PasswordMismatch) Then
                     ' On OK the edited DeviceManagementInfoData replaces m_DeviceManagementInfo,
@@ -270,6 +269,9 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits CSdkSequence : Implements 
                         loadResult = False
                         Exit Try
                     End If
+                Else
+                    LastError = ESDKLIBERROR.CONNECT
+                    Return False
                 End If
             End If
             '-----------------------------------------------
