@@ -169,6 +169,9 @@ Namespace SdkLibV65.ExecutableTask
                             LastError = ComSequence.CSdkSequence.ESDKLIBERROR.CONNECT
                             Return False
                         End If
+                    Else
+                        LastError = ComSequence.CSdkSequence.ESDKLIBERROR.CONNECT
+                        Return False
                     End If
                 End If
 
