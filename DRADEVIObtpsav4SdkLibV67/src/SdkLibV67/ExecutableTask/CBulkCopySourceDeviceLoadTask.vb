@@ -201,6 +201,9 @@ Namespace SdkLibV67.ExecutableTask
                             Me.LastError = CSdkSequence.ESDKLIBERROR.CONNECT
                             Return False
                         End If
+                    Else
+                        Me.LastError = CSdkSequence.ESDKLIBERROR.CONNECT
+                        Return False
                     End If
 
                 End If
