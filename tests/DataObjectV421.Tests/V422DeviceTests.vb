@@ -31,6 +31,34 @@ Public Class V422DeviceTests
         Assert.True(container.MfpDataList(0).IntegratedMfpData.Device.DeviceDataB02.Equals(loaded.MfpDataList(0).IntegratedMfpData.Device.DeviceDataB02))
         Assert.Equal("300", loaded.MfpDataList(0).IntegratedMfpData.Device.DeviceDataB02.Authentication.TrackCollection(0).TrackSetting.TotalPrint.Limit)
         Assert.Equal(CBackupConst.EBackupType.SystemBackup, loaded.FileHeader.BackupType)
+        ' The SMTP receive switch that the backup kept at its default reads as off.
+        Assert.False(loaded.MfpDataList(0).IntegratedMfpData.Device.DeviceDataB02.DeviceAdminSetting.NetworkSetting.MailReceiveSmtp.IsEnable)
+    End Sub
+
+    <Fact>
+    Public Sub CopyKeepsEveryMemberAndEqualsSeesEachEdit()
+        ' The write sequences copy the device's data before an edit and write what Equals finds changed.
+        Dim data = New CDevice().DeviceDataB02
+        data.Address.DefulatAddressSetting.DefaultSendJob.ScanConfiguration.SetDefault()
+        data.DeviceAdminSetting.DeviceDetailInfo.Sensor = New Device.AdminSetting.DetailInfo.CSensor With {.ColorSpace = "Monochrome"}
+        data.DeviceAdminSetting.PermanentSetting.Fax.EnableSenderInfoApportion = True
+
+        Dim copy = data.Copy()
+        ' Reading a switch is no edit.
+        Assert.False(copy.DeviceAdminSetting.NetworkSetting.Ieee8021x.Supplicant.ClientCertificate.IsEnable)
+        Assert.True(data.Equals(copy))
+        Assert.Equal("Monochrome", copy.DeviceAdminSetting.DeviceDetailInfo.Sensor.ColorSpace)
+        Assert.True(copy.DeviceAdminSetting.PermanentSetting.Fax.EnableSenderInfoApportion)
+
+        Dim edits As Action(Of Device.CDeviceData)() = {
+            Sub(d) d.DeviceAdminSetting.DeviceDetailInfo.Sensor.ColorSpace = "FullColor",
+            Sub(d) d.DeviceAdminSetting.PermanentSetting.Fax.EnableSenderInfoApportion = False,
+            Sub(d) d.DeviceAdminSetting.PermanentSetting.Security.DeleteBoxDocument.Enable = "On"}
+        For Each edit In edits
+            Dim edited = data.Copy()
+            edit(edited)
+            Assert.False(data.Equals(edited))
+        Next
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
