@@ -382,6 +382,7 @@ Namespace AdminSetting.Permanent
                 .PCFaxSendSetting = Me.PCFaxSendSetting.Copy
                 .PCFaxSetting = Me.PCFaxSetting.Copy
                 .ReceiveInfoApportion = Me.ReceiveInfoApportion
+                .SenderInfoApportion = Me.SenderInfoApportion
                 .Forwarding2 = Me.Forwarding2.Copy
                 .PCFaxSetting2 = Me.PCFaxSetting2.Copy
                 .FaxImageQualitySetting = Me.FaxImageQualitySetting.Copy
@@ -417,6 +418,7 @@ Namespace AdminSetting.Permanent
                 ' Compared as raw text, so "Off" and an empty string differ even though both read
                 ' False through EnableReceiveInfoApportion.
                 If Not Me.ReceiveInfoApportion.Equals(.ReceiveInfoApportion) Then Return False
+                If Not String.Equals(Me.SenderInfoApportion, .SenderInfoApportion) Then Return False
                 If Not Me.Forwarding2.Equals(.Forwarding2) Then Return False
                 If Not Me.PCFaxSetting2.Equals(.PCFaxSetting2) Then Return False
                 If Not Me.FaxImageQualitySetting.Equals(.FaxImageQualitySetting) Then Return False
