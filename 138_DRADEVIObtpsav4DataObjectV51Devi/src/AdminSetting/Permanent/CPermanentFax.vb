@@ -55,6 +55,7 @@ Namespace AdminSetting.Permanent
                 ' ReceiveInfoApportion is a String, and .NET strings are immutable, so sharing the
                 ' reference is as good as copying it.
                 .ReceiveInfoApportion = Me.ReceiveInfoApportion
+                .SenderInfoApportion = Me.SenderInfoApportion
                 ' Forwarding2 and PCFaxSetting2 reuse the types of Forwarding and PCFaxSetting.
                 ' They are cloned separately so the copy never shares one instance between the two
                 ' slots.
@@ -113,6 +114,8 @@ Namespace AdminSetting.Permanent
                 ElseIf Me.PCFaxSetting.Equals(.PCFaxSetting) = False Then
                     Return False
                 ElseIf Me.ReceiveInfoApportion.Equals(.ReceiveInfoApportion) = False Then
+                    Return False
+                ElseIf String.Equals(Me.SenderInfoApportion, .SenderInfoApportion) = False Then
                     Return False
                 ElseIf Me.Forwarding2.Equals(.Forwarding2) = False Then
                     Return False
