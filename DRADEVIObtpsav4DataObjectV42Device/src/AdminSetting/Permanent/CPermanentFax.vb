@@ -532,6 +532,7 @@ Namespace AdminSetting.Permanent
                 .FaxSender = Me.FaxSender.Copy
                 .PCFaxSetting = Me.PCFaxSetting.Copy
                 .ReceiveInfoApportion = Me.ReceiveInfoApportion
+                .SenderInfoApportion = Me.SenderInfoApportion
                 .Forwarding2 = Me.Forwarding2.Copy
                 .PCFaxSetting2 = Me.PCFaxSetting2.Copy
                 .FaxImageQualitySetting = Me.FaxImageQualitySetting.Copy
@@ -608,6 +609,7 @@ Namespace AdminSetting.Permanent
 
                 '   info apportion
                 If Me.ReceiveInfoApportion.Equals(.ReceiveInfoApportion) = False Then Return False
+                If String.Equals(Me.SenderInfoApportion, .SenderInfoApportion) = False Then Return False
 
                 '   forward2
                 If Me.Forwarding2.Equals(.Forwarding2) = False Then Return False
