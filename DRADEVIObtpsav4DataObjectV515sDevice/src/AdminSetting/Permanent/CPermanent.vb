@@ -375,6 +375,7 @@ Namespace AdminSetting.Permanent
                 .FaxSender = Me.FaxSender.Copy()
                 .PCFaxSetting = Me.PCFaxSetting.Copy()
                 .ReceiveInfoApportion = Me.ReceiveInfoApportion
+                .SenderInfoApportion = Me.SenderInfoApportion
                 .Forwarding2 = Me.Forwarding2.Copy()
                 .PCFaxSetting2 = Me.PCFaxSetting2.Copy()
             End With
@@ -441,6 +442,9 @@ Namespace AdminSetting.Permanent
                     Return False
                 End If
                 If Me.ReceiveInfoApportion.Equals(.ReceiveInfoApportion) = False Then
+                    Return False
+                End If
+                If String.Equals(Me.SenderInfoApportion, .SenderInfoApportion) = False Then
                     Return False
                 End If
                 If Me.Forwarding2.Equals(.Forwarding2) = False Then
