@@ -389,7 +389,7 @@ Public Class CSecurity
             .SslCertificate = Me.SslCertificate
             .DeleteTouchAndPrint = Me.DeleteTouchAndPrint.Copy
             .DeleteAuthAndPrint = Me.DeleteAuthAndPrint
-            .DeleteBoxDocument = Me.DeleteBoxDocument
+            .DeleteBoxDocument = Me.DeleteBoxDocument.Copy
             .BoxCreatePermission = Me.BoxCreatePermission
             .SecurePrintLimited = Me.SecurePrintLimited
             .CopyGuardEnable = Me.CopyGuardEnable
