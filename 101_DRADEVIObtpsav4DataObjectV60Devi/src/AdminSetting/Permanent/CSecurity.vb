@@ -587,7 +587,7 @@ Namespace AdminSetting.Permanent
                 .SslCertificate = SslCertificate
                 .DeleteTouchAndPrint = DeleteTouchAndPrint.Copy()
                 .DeleteAuthAndPrint = DeleteAuthAndPrint
-                .DeleteBoxDocument = DeleteBoxDocument
+                .DeleteBoxDocument = DeleteBoxDocument.Copy()
                 .BoxCreatePermission = BoxCreatePermission
                 .SecurePrintLimited = SecurePrintLimited
                 .CopyGuardEnable = CopyGuardEnable
