@@ -350,9 +350,9 @@ Public Class CSecurity
 #Region " Copy関数 "
     Public Function Copy() As CSecurity
         ' The object initializer runs after the constructor, so every listed property overwrites
-        ' the constructor default. HddOverwrite and DeleteBoxDocument are assigned without .Copy,
-        ' so the copy and the source refer to the same instances, and changing one changes the
-        ' other. The remaining nested objects are copied.
+        ' the constructor default. HddOverwrite is assigned without .Copy, so the copy and the
+        ' source refer to the same instance, and changing one changes the other. The remaining
+        ' nested objects are copied.
         Return New CSecurity With {.SecurityLevel = Me.SecurityLevel, _
                                    .HddPassword = Me.HddPassword, _
                                    .HddOverwriteErase = Me.HddOverwriteErase, _
@@ -369,7 +369,7 @@ Public Class CSecurity
                                    .SslCertificate = Me.SslCertificate, _
                                    .DeleteTouchAndPrint = Me.DeleteTouchAndPrint.Copy, _
                                    .DeleteAuthAndPrint = Me.DeleteAuthAndPrint, _
-                                   .DeleteBoxDocument = Me.DeleteBoxDocument, _
+                                   .DeleteBoxDocument = Me.DeleteBoxDocument.Copy, _
                                    .BoxCreatePermission = Me.BoxCreatePermission, _
                                    .SecurePrintLimited = Me.SecurePrintLimited, _
                                    .CopyGuardEnable = Me.CopyGuardEnable, _
