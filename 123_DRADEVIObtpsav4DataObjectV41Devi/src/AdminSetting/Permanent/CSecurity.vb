@@ -391,7 +391,7 @@ Public Class CSecurity
             .SslCertificate = SslCertificate
             .DeleteTouchAndPrint = DeleteTouchAndPrint.Copy
             .DeleteAuthAndPrint = DeleteAuthAndPrint
-            .DeleteBoxDocument = DeleteBoxDocument
+            .DeleteBoxDocument = DeleteBoxDocument.Copy()
             .BoxCreatePermission = BoxCreatePermission
             .SecurePrintLimited = SecurePrintLimited
             .CopyGuardEnable = CopyGuardEnable
