@@ -381,7 +381,7 @@ Public Class CSecurity
             ''[NF]認証プリントの受信原稿削除
             .DeleteAuthAndPrint = Me.DeleteAuthAndPrint
             ''[NF]ボックスの受信原稿削除
-            .DeleteBoxDocument = Me.DeleteBoxDocument
+            .DeleteBoxDocument = Me.DeleteBoxDocument.Copy()
             ''[BoxCreatePermission]一般ユーザー登録パスワード変更許可設定対応
             .BoxCreatePermission = Me.BoxCreatePermission
             ''[NF]安全なプリントの設定制限
