@@ -596,7 +596,7 @@ Namespace AdminSetting.Permanent
             objNew.SslCertificate = Me.SslCertificate
             objNew.DeleteTouchAndPrint = Me.DeleteTouchAndPrint.Copy()
 			objNew.DeleteAuthAndPrint = Me.DeleteAuthAndPrint
-			objNew.DeleteBoxDocument = Me.DeleteBoxDocument
+			objNew.DeleteBoxDocument = Me.DeleteBoxDocument.Copy()
 			objNew.BoxCreatePermission = Me.BoxCreatePermission
 			objNew.SecurePrintLimited = Me.SecurePrintLimited
 			objNew.CopyGuardEnable = Me.CopyGuardEnable
