@@ -162,12 +162,12 @@ Namespace AdminSetting.Network
         End Function
 
         ''' <summary>
-        ''' Reads false only when the stored value equals "Off"; every other text reads true. The
+        ''' Reads false only when the stored value is "Off" or "False"; other text reads true. The
         ''' setter writes "On" or "Off".
         ''' </summary>
         <XmlIgnore()> Public Property IsEnable() As Boolean
             Get
-                If (myEnable = SslType_Off) Then Return False Else Return True
+                If (myEnable = SslType_Off OrElse myEnable = "False") Then Return False Else Return True
             End Get
             Set(ByVal _value As Boolean)
                 If (_value) Then myEnable = "On" Else myEnable = SslType_Off
