@@ -169,7 +169,7 @@ Namespace AdminSetting.Network
         <Xml.Serialization.XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                If (Me.myEnable = SslType_Off) Then
+                If (Me.myEnable = SslType_Off OrElse Me.myEnable = "False") Then
                     Return False
                 End If
                 Return True
