@@ -188,13 +188,13 @@ Namespace AdminSetting.Network
 #Region "Property - Other"
         ''' <summary>
         ''' Unlike the CBool switches in the other records, this reads False only for the exact text
-        ''' "Off". Any other stored text reads True. The setter writes "On" or "Off", not "True" or
+        ''' "Off" or "False". Other stored text reads True. The setter writes "On" or "Off", not "True" or
         ''' "False".
         ''' </summary>
         <XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                If Me.myEnable = SslType_Off Then
+                If Me.myEnable = SslType_Off OrElse Me.myEnable = "False" Then
                     Return False
                 Else
                     Return True
