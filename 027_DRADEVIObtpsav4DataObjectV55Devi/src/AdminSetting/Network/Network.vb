@@ -1375,10 +1375,10 @@ Namespace AdminSetting.Network
         <XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' Only the exact text "Off" reads as disabled, and any other text reads as
+                ' Only the exact texts "Off" and "False" read as disabled; any other text reads as
                 ' enabled. The test reuses SslType_Off, so changing that constant's value also
                 ' changes how Enable is read.
-                If myEnable = SslType_Off Then
+                If myEnable = SslType_Off OrElse myEnable = "False" Then
                     Return False
                 Else
                     Return True
