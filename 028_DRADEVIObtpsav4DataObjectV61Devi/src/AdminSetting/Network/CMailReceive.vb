@@ -587,7 +587,7 @@ Namespace AdminSetting.Network
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                If myEnable = SslType_Off Then Return False
+                If myEnable = SslType_Off OrElse myEnable = "False" Then Return False
                 Return True
             End Get
             Set(ByVal Value As Boolean)
