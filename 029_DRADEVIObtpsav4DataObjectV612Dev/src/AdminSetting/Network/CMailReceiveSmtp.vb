@@ -297,8 +297,8 @@ Namespace AdminSetting.Network
         <XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' Any text other than "Off" reads as on.
-                If myEnable = SslType_Off Then
+                ' Any text other than "Off" or "False" reads as on.
+                If myEnable = SslType_Off OrElse myEnable = "False" Then
                     Return False
                 Else
                     Return True
