@@ -257,9 +257,9 @@ Namespace AdminSetting.Network
         <XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' Only the exact text "Off", the value of SslType_Off, reads as False. Any other
+                ' Only "Off" (the value of SslType_Off) and "False" read as False. Any other
                 ' text, including Nothing or empty, reads as True.
-                If myEnable = SslType_Off Then
+                If myEnable = SslType_Off OrElse myEnable = "False" Then
                     Return False
                 Else
                     Return True
