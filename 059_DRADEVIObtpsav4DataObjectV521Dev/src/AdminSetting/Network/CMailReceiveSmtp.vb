@@ -170,9 +170,9 @@ Namespace AdminSetting.Network
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' Compares against the text "Off", which is the value of SslType_Off. Any other
+                ' Compares against "Off", the value of SslType_Off, and "False". Any other
                 ' text, including an empty string, reads as True.
-                If myEnable = SslType_Off Then
+                If myEnable = SslType_Off OrElse myEnable = "False" Then
                     IsEnable = False
                 Else
                     IsEnable = True
