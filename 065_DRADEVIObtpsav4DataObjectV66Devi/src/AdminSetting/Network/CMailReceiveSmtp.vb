@@ -193,9 +193,9 @@ Namespace AdminSetting.Network
         <XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' Only the exact text "Off" reads false, and every other stored value reads true.
+                ' Only the exact texts "Off" and "False" read false; every other value reads true.
                 ' The setter writes "On" or "Off", not "True" or "False".
-                If myEnable = SslType_Off Then
+                If myEnable = SslType_Off OrElse myEnable = "False" Then
                     Return False
                 End If
                 Return True
