@@ -1235,9 +1235,9 @@ Namespace AdminSetting.Network
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' Only the exact text "Off" reads as disabled; any other stored text reads as
+                ' Only the exact texts "Off" and "False" read as disabled; other text reads as
                 ' enabled. SslType_Off is reused here only for its value "Off".
-                If (myEnable = SslType_Off) Then
+                If (myEnable = SslType_Off OrElse myEnable = "False") Then
                     Return False
                 Else
                     Return True
