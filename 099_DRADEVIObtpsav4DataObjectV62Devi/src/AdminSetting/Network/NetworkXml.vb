@@ -933,8 +933,8 @@ Namespace AdminSetting.Network
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' Only the exact text "Off" reads as False. Any other stored text reads as True.
-                If myEnable = SslType_Off Then
+                ' Only the exact texts "Off" and "False" read as False. Other text reads as True.
+                If myEnable = SslType_Off OrElse myEnable = "False" Then
                     Return False
                 End If
                 Return True
