@@ -184,9 +184,9 @@ Public Class CMailReceiveSmtp
     <XmlIgnore()> Public Property IsEnable() As Boolean
         Get
             ' Tests against SslType_Off only because its text is "Off". Changing that constant
-            ' changes which Enable value reads as disabled. Any other text, including empty text,
+            ' changes which Enable value reads as disabled, as "False" does. Other text, even empty,
             ' reads as True.
-            If myEnable = SslType_Off Then
+            If myEnable = SslType_Off OrElse myEnable = "False" Then
                 Return False
             Else
                 Return True
