@@ -232,7 +232,7 @@ Namespace AdminSetting.Network
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                If Me.myEnable = SslType_Off Then
+                If Me.myEnable = SslType_Off OrElse Me.myEnable = "False" Then
                     Return False
                 Else
                     Return True
