@@ -261,7 +261,7 @@ Namespace AdminSetting.Network
         <XmlIgnore()> _
         Property IsEnable() As Boolean
             Get
-                If Me.myEnable = SslType_Off Then
+                If Me.myEnable = SslType_Off OrElse Me.myEnable = "False" Then
                     Return False
                 End If
                 Return True
