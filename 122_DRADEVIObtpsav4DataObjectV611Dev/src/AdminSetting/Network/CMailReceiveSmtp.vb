@@ -245,9 +245,9 @@ Namespace AdminSetting.Network
         <XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' SslType_Off is used here only for its text "Off". Any other value, Nothing
+                ' SslType_Off gives the text "Off"; it and "False" read False. Any other value, Nothing
                 ' included, reads as True.
-                If Me.myEnable = SslType_Off Then
+                If Me.myEnable = SslType_Off OrElse Me.myEnable = "False" Then
                     Return False
                 End If
                 Return True
