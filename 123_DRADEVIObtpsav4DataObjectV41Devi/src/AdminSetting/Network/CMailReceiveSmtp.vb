@@ -198,10 +198,10 @@ Namespace AdminSetting.Network
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' Only the text "Off" reads as False; any other value reads as True, and nothing
+                ' Only "Off" and "False" read as False; any other value reads as True, and nothing
                 ' throws. The match uses SslType_Off, so changing that constant also changes how
                 ' Enable is read.
-                If myEnable = SslType_Off Then
+                If myEnable = SslType_Off OrElse myEnable = "False" Then
                     Return False
                 Else
                     Return True
