@@ -546,7 +546,7 @@ Namespace AdminSetting.Network
         Public Property IsEnable() As Boolean
             Get
                 ' Enable
-				If myEnable = SslType_Off Then
+				If myEnable = SslType_Off OrElse myEnable = "False" Then
 					Return False
 				Else
 					Return True
@@ -556,7 +556,7 @@ Namespace AdminSetting.Network
                 ' Enable
 				If Value Then
 					' Stores "On" or "Off" rather than "True" or "False"; the getter treats any
-					' text other than "Off" as enabled.
+					' text other than "Off" or "False" as enabled.
 					myEnable = "On"
 				Else
 					myEnable = SslType_Off
