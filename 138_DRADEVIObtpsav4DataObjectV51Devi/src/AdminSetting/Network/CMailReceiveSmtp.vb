@@ -174,7 +174,7 @@ Namespace AdminSetting.Network
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                If (myEnable = SslType_Off) Then
+                If (myEnable = SslType_Off OrElse myEnable = "False") Then
                     Return False
                 End If
                 Return True
