@@ -340,7 +340,7 @@ Public Class CMailReceiveSmtp
     <System.Xml.Serialization.XmlIgnore()> _
     Public Property IsEnable() As Boolean
         Get
-            If myEnable = SslType_Off Then
+            If myEnable = SslType_Off OrElse myEnable = "False" Then
                 Return False
             Else
                 Return True
