@@ -191,7 +191,7 @@ Namespace AdminSetting.Network
 #Region "IENABLE"
         ''' <summary>
         ''' The setter writes "On" or "Off" into Enable; the "Off" text comes from SslType_Off. The
-        ''' getter returns False only for exactly "Off", and any other text reads True.
+        ''' getter returns False only for exactly "Off" or "False"; other text reads True.
         ''' </summary>
         <XmlIgnore()> _
         Public Property IsEnable() As Boolean
@@ -203,7 +203,7 @@ Namespace AdminSetting.Network
                 End If
             End Set
             Get
-                If myEnable = CMailReceiveSmtp.SslType_Off Then
+                If myEnable = CMailReceiveSmtp.SslType_Off OrElse myEnable = "False" Then
                     Return False
                 End If
 
