@@ -260,10 +260,10 @@ Public Class CMailReceiveSmtp
     <XmlIgnore()> _
     Public Property IsEnable() As Boolean
         Get
-            ' Only the exact text "Off" reads as False, and any other value reads as True.
+            ' Only the exact texts "Off" and "False" read as False; other values read True.
             ' SslType_Off is used here only for its "Off" text, so changing that constant also
             ' changes how Enable and DsnResult are read and written.
-            If Me.myEnable=SslType_Off Then
+            If Me.myEnable=SslType_Off OrElse Me.myEnable = "False" Then
                 Return False
             Else
                 Return True
