@@ -190,8 +190,8 @@ Namespace AdminSetting.Network
             Get
                 ' SslType_Off supplies the Off text for Enable and DsnResult, so changing that
                 ' constant changes what these flags store and read. Only the exact, case-sensitive
-                ' text "Off" reads False, and every other text reads True.
-                If myEnable = SslType_Off Then
+                ' texts "Off" and "False" read False, and every other text reads True.
+                If myEnable = SslType_Off OrElse myEnable = "False" Then
                     Return False
                 Else
                     Return True
