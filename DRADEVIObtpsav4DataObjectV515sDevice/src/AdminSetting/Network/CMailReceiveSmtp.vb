@@ -158,13 +158,13 @@ Namespace AdminSetting.Network
         End Function
 
         ''' <summary>
-        ''' Only the exact text "Off" (SslType_Off) reads False, and any other text reads True. The
+        ''' Only "Off" (SslType_Off) or the default "False" reads False; other text reads True. The
         ''' setter stores "On" or "Off".
         ''' </summary>
         <XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                If myEnable = SslType_Off Then
+                If myEnable = SslType_Off OrElse myEnable = "False" Then
                     Return False
                 End If
                 Return True
