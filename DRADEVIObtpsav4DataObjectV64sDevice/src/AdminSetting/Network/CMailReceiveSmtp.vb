@@ -259,10 +259,10 @@ Namespace AdminSetting.Network
 		<XmlIgnoreAttribute()> _
 			Public Property IsEnable() As Boolean
 			Get
-				' Only the exact text "Off" reads as False; every other stored text reads True.
+				' Only the exact texts "Off" and "False" read False; other stored text reads True.
 				' The setter writes "On" or "Off". Enable therefore holds different words
 				' depending on whether it was last set through Enable or through IsEnable.
-				If myEnable = SslType_Off Then Return False
+				If myEnable = SslType_Off OrElse myEnable = "False" Then Return False
 				Return True
 			End Get
 			Set(ByVal value As Boolean)
