@@ -172,12 +172,12 @@ Namespace AdminSetting.Network
         End Function
 
         ''' <summary>
-        ''' Only the exact text "Off", taken from SslType_Off, reads as False. The setter writes
+        ''' Only "Off" (from SslType_Off) and "False" read as False. The setter writes
         ''' "On" or "Off", not "True" or "False".
         ''' </summary>
         <XmlIgnore()> Public Property IsEnable() As Boolean
             Get
-                If myEnable = SslType_Off Then
+                If myEnable = SslType_Off OrElse myEnable = "False" Then
                     Return False
                 Else
                     Return True
