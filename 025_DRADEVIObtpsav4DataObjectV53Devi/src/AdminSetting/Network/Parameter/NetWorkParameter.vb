@@ -417,8 +417,7 @@ Namespace AdminSetting.Network.Parameter
             Get
 
                 ' The VB = operator treats Nothing as "", so a Nothing Enable reads False here.
-                ' Unlike the getters in CAutoLdapSearch and CClientCertificate, this getter does
-                ' not rewrite the field.
+                ' Unlike the getter in CAutoLdapSearch, this getter does not rewrite the field.
                 If myEnable = Enable_On Then
                     Return True
                 Else
@@ -513,10 +512,9 @@ Namespace AdminSetting.Network.Parameter
         <XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' The getter rewrites an empty or Nothing Enable to "Off". Reading IsEnable on one
-                ' of two objects that both hold "" makes them compare unequal.
+                ' An empty or Nothing Enable reads as off and is left as it is.
                 If myEnable Is Nothing OrElse myEnable.Length = 0 Then
-                    myEnable = COMMON_OFF
+                    Return False
                 End If
 
                 If myEnable.Equals(COMMON_ON) Then
