@@ -92,10 +92,10 @@ Namespace AdminSetting.Network.Parameter
             Get
                 '初期状態はOff
                 If myEnable Is Nothing OrElse myEnable.Length = 0 Then
-                    ' Reading IsEnable rewrites an empty or Nothing Enable to "Off". A getter call
-                    ' therefore changes what Enable returns and what Equals compares: an untouched
-                    ' copy still holding "" becomes unequal.
-                    myEnable = COMMON_OFF
+                    ' An empty or Nothing Enable reads as off and is left as it is, so reading
+                    ' IsEnable does not change what Enable returns or what Equals compares.
+                    IsEnable = False
+                    Exit Property
                 End If
                 ' Only exactly "On" reads True.
                 If Me.myEnable.Equals(COMMON_ON) Then
