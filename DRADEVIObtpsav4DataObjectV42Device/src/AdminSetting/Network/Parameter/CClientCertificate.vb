@@ -75,10 +75,9 @@ Public Class CClientCertificate
     <XmlIgnore()> _
     Public Property IsEnable() As Boolean
         Get
-            ' Reading IsEnable replaces an empty or Nothing Enable with "Off". The read therefore
-            ' changes Enable and can change the result of Equals against a copy taken earlier.
+            ' An empty or Nothing Enable reads as off and is left as it is.
             If myEnable Is Nothing OrElse myEnable.Length = 0 Then
-                myEnable = COMMON_OFF
+                Return False
             End If
 
             ' Only an exact "On" reads as enabled.
