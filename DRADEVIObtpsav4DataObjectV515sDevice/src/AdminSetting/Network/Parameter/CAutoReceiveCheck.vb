@@ -110,8 +110,7 @@ Namespace AdminSetting.Network.Parameter
             Get
 
                 ' The VB = operator treats Nothing as "", so a Nothing Enable reads False here.
-                ' Unlike the getters in CAutoLdapSearch and CClientCertificate, this getter does
-                ' not rewrite the field.
+                ' Unlike the getter in CAutoLdapSearch, this getter does not rewrite the field.
                 If myEnable = Enable_On Then
                     Return True
                 Else

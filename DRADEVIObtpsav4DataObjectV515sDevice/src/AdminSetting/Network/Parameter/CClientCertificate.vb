@@ -77,10 +77,9 @@ Namespace AdminSetting.Network.Parameter
         <XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' The getter rewrites an empty or Nothing Enable to "Off". Reading IsEnable on one
-                ' of two objects that both hold "" makes them compare unequal.
+                ' An empty or Nothing Enable reads as off and is left as it is.
                 If myEnable Is Nothing OrElse myEnable.Length = 0 Then
-                    myEnable = COMMON_OFF
+                    Return False
                 End If
 
                 If myEnable.Equals(COMMON_ON) Then
