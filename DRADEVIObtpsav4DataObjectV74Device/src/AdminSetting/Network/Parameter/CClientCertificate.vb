@@ -22,8 +22,7 @@ Namespace AdminSetting.Network.Parameter
         End Property
 
         Public Sub New()
-            ' Starts as "", not "Off". The first read of IsEnable rewrites it to "Off", so Equals
-            ' against an untouched instance gives a different result after that read.
+            ' Starts as "", not "Off". IsEnable reads it as off.
             Me.myEnable = ""
         End Sub
 
@@ -54,7 +53,7 @@ Namespace AdminSetting.Network.Parameter
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsEnable As Boolean
             Get
-                If String.IsNullOrEmpty(myEnable) Then myEnable = COMMON_OFF
+                If String.IsNullOrEmpty(myEnable) Then Return False
                 If Me.myEnable.Equals(COMMON_ON) Then
                     Return True
                 Else
