@@ -112,6 +112,7 @@ Namespace AdminSetting
                 .LoadingOption = LoadingOption.Copy
                 .ControllerInfList = ControllerInfList.Copy
                 .SupportFunction = SupportFunction.Copy
+                If Sensor IsNot Nothing Then .Sensor = Sensor.Copy
                 .ExtensionFunction = ExtensionFunction.Copy
                 .SystemConnection = SystemConnection.Copy
             End With
@@ -130,6 +131,11 @@ Namespace AdminSetting
                 If (LoadingOption.Equals(.LoadingOption) = False) Then Return False
                 If (ControllerInfList.Equals(.ControllerInfList) = False) Then Return False
                 If (SupportFunction.Equals(.SupportFunction) = False) Then Return False
+                If Sensor Is Nothing OrElse .Sensor Is Nothing Then
+                    If Sensor IsNot .Sensor Then Return False
+                ElseIf (Sensor.Equals(.Sensor) = False) Then
+                    Return False
+                End If
                 If (ExtensionFunction.Equals(.ExtensionFunction) = False) Then Return False
                 If (SystemConnection.Equals(.SystemConnection) = False) Then Return False
             End With
