@@ -94,6 +94,7 @@ Public Class CDeviceDetailInfo
             .LoadingOption = Me.LoadingOption.Copy()
             .ControllerInfList = Me.ControllerInfList.Copy()
             .SupportFunction = Me.SupportFunction.Copy()
+            If Me.Sensor IsNot Nothing Then .Sensor = Me.Sensor.Copy()
             .ExtensionFunction = Me.ExtensionFunction.Copy()
             .SystemConnection = Me.SystemConnection.Copy()
         End With
@@ -112,6 +113,11 @@ Public Class CDeviceDetailInfo
         If Me.LoadingOption.Equals(objTarget.LoadingOption) = False Then Return False
         If Me.ControllerInfList.Equals(objTarget.ControllerInfList) = False Then Return False
         If Me.SupportFunction.Equals(objTarget.SupportFunction) = False Then Return False
+        If Me.Sensor Is Nothing OrElse objTarget.Sensor Is Nothing Then
+            If Me.Sensor IsNot objTarget.Sensor Then Return False
+        ElseIf Me.Sensor.Equals(objTarget.Sensor) = False Then
+            Return False
+        End If
         If Me.ExtensionFunction.Equals(objTarget.ExtensionFunction) = False Then Return False
         If Me.SystemConnection.Equals(objTarget.SystemConnection) = False Then Return False
 
