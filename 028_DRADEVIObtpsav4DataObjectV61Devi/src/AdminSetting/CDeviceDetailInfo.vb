@@ -194,6 +194,7 @@ Namespace AdminSetting
                 .LoadingOption = Me.LoadingOption.Copy
                 .ControllerInfList = Me.ControllerInfList.Copy
                 .SupportFunction = Me.SupportFunction.Copy
+                If Me.Sensor IsNot Nothing Then .Sensor = Me.Sensor.Copy
                 .ExtensionFunction = Me.ExtensionFunction.Copy
                 .SystemConnection = Me.SystemConnection.Copy
 
@@ -221,6 +222,11 @@ Namespace AdminSetting
                 ' not change the result.
                 If Me.ControllerInfList.Equals(.ControllerInfList) = False Then Return False
                 If Me.SupportFunction.Equals(.SupportFunction) = False Then Return False
+                If Me.Sensor Is Nothing OrElse .Sensor Is Nothing Then
+                    If Me.Sensor IsNot .Sensor Then Return False
+                ElseIf Me.Sensor.Equals(.Sensor) = False Then
+                    Return False
+                End If
                 If Me.ExtensionFunction.Equals(.ExtensionFunction) = False Then Return False
                 If Me.SystemConnection.Equals(.SystemConnection) = False Then Return False
 
