@@ -92,6 +92,7 @@ Public Class CDeviceDetailInfo
             .LoadingOption = Me.LoadingOption.Copy
             .ControllerInfList = Me.ControllerInfList.Copy
             .SupportFunction = Me.SupportFunction.Copy
+            If Me.Sensor IsNot Nothing Then .Sensor = Me.Sensor.Copy
             .ExtensionFunction = Me.ExtensionFunction.Copy
             .SystemConnection = Me.SystemConnection.Copy
         End With
@@ -116,6 +117,11 @@ Public Class CDeviceDetailInfo
                 Return False
             End If
             If Me.SupportFunction.Equals(.SupportFunction) = False Then
+                Return False
+            End If
+            If Me.Sensor Is Nothing OrElse .Sensor Is Nothing Then
+                If Me.Sensor IsNot .Sensor Then Return False
+            ElseIf Me.Sensor.Equals(.Sensor) = False Then
                 Return False
             End If
             If Me.ExtensionFunction.Equals(.ExtensionFunction) = False Then
