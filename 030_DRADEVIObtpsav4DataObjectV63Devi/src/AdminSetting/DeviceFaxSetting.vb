@@ -3,7 +3,7 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV63.Device.AdminSetting.Permanent
 
 Namespace AdminSetting
     ''' <summary>
-    ''' Copy and Equals walk the same six parts in the same order.
+    ''' Copy and Equals walk the same seven parts in the same order.
     ''' </summary>
     Public Class CDeviceDetailInfo
 #Region " Public Property "
@@ -48,8 +48,7 @@ Namespace AdminSetting
 		End Property
 
 		''' <summary>
-		''' Unlike the other parts, Sensor starts as Nothing and is left out of Copy and Equals. A
-		''' copy has no Sensor, and two objects that differ only in Sensor compare equal.
+		''' Unlike the other parts, Sensor starts as Nothing. Copy and Equals handle a Nothing Sensor.
 		''' </summary>
 		Private mySensor As CSensor
 		Public Property Sensor As CSensor
@@ -85,7 +84,7 @@ Namespace AdminSetting
 #Region " Public Function "
 		''' <summary>
 		''' Each part is rebuilt through its own Copy, so a part set to Nothing makes this throw.
-		''' Sensor is not affected because it is skipped.
+		''' A Nothing Sensor stays Nothing.
 		''' </summary>
 		Public Function Copy() As CDeviceDetailInfo
 			Dim objDestDeviceGeneralInfo As New CDeviceDetailInfo
@@ -94,6 +93,7 @@ Namespace AdminSetting
 				.LoadingOption = Me.LoadingOption.Copy()
 				.ControllerInfList = Me.ControllerInfList.Copy()
 				.SupportFunction = Me.SupportFunction.Copy()
+				If Me.Sensor IsNot Nothing Then .Sensor = Me.Sensor.Copy()
 				.ExtensionFunction = Me.ExtensionFunction.Copy()
 				.SystemConnection = Me.SystemConnection.Copy()
 			End With
@@ -116,6 +116,11 @@ Namespace AdminSetting
 					Return False
 				End If
 				If (Me.SupportFunction.Equals(.SupportFunction) = False) Then
+					Return False
+				End If
+				If Me.Sensor Is Nothing OrElse .Sensor Is Nothing Then
+					If Me.Sensor IsNot .Sensor Then Return False
+				ElseIf (Me.Sensor.Equals(.Sensor) = False) Then
 					Return False
 				End If
 				If (Me.ExtensionFunction.Equals(.ExtensionFunction) = False) Then
