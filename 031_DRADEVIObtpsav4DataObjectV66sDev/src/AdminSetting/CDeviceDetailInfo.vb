@@ -138,6 +138,7 @@ Namespace AdminSetting
                 .LoadingOption = objSrc.LoadingOption.Copy()
                 .ControllerInfList = objSrc.ControllerInfList.Copy
                 .SupportFunction = objSrc.SupportFunction.Copy
+                If objSrc.Sensor IsNot Nothing Then .Sensor = objSrc.Sensor.Copy
                 .ExtensionFunction = objSrc.ExtensionFunction.Copy
                 .SystemConnection = objSrc.SystemConnection.Copy
             End With
@@ -164,6 +165,11 @@ Namespace AdminSetting
                 If .LoadingOption.Equals(objDest.LoadingOption) = False Then Return False
                 If .ControllerInfList.Equals(objDest.ControllerInfList) = False Then Return False
                 If .SupportFunction.Equals(objDest.SupportFunction) = False Then Return False
+                If .Sensor Is Nothing OrElse objDest.Sensor Is Nothing Then
+                    If .Sensor IsNot objDest.Sensor Then Return False
+                ElseIf .Sensor.Equals(objDest.Sensor) = False Then
+                    Return False
+                End If
                 If .ExtensionFunction.Equals(objDest.ExtensionFunction) = False Then Return False
                 If .SystemConnection.Equals(objDest.SystemConnection) = False Then Return False
             End With
