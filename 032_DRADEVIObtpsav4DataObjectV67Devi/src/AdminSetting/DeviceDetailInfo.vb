@@ -116,6 +116,7 @@ Namespace AdminSetting
 				.LoadingOption = Me.LoadingOption.Copy()
 				.ControllerInfList = Me.ControllerInfList.Copy()
 				.SupportFunction = Me.SupportFunction.Copy()
+				If Me.Sensor IsNot Nothing Then .Sensor = Me.Sensor.Copy()
 				.ExtensionFunction = Me.ExtensionFunction.Copy()
 				.SystemConnection = Me.SystemConnection.Copy()
 			End With
@@ -132,6 +133,11 @@ Namespace AdminSetting
 				If Not Me.LoadingOption.Equals(.LoadingOption) Then Return False
 				If Not Me.ControllerInfList.Equals(.ControllerInfList) Then Return False
 				If Not Me.SupportFunction.Equals(.SupportFunction) Then Return False
+				If Me.Sensor Is Nothing OrElse .Sensor Is Nothing Then
+					If Me.Sensor IsNot .Sensor Then Return False
+				ElseIf Not Me.Sensor.Equals(.Sensor) Then
+					Return False
+				End If
 				If Not Me.ExtensionFunction.Equals(.ExtensionFunction) Then Return False
 				If Not Me.SystemConnection.Equals(.SystemConnection) Then Return False
 			End With
