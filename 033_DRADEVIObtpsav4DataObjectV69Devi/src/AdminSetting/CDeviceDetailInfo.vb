@@ -113,6 +113,7 @@ Public Class CDeviceDetailInfo
             .LoadingOption = Me.LoadingOption.Copy()
             .ControllerInfList = Me.ControllerInfList.Copy()
             .SupportFunction = Me.SupportFunction.Copy()
+            If Me.Sensor IsNot Nothing Then .Sensor = Me.Sensor.Copy()
             .ExtensionFunction = Me.ExtensionFunction.Copy()
             .SystemConnection = Me.SystemConnection.Copy()
         End With
@@ -146,6 +147,11 @@ Public Class CDeviceDetailInfo
             If Not Me.SupportFunction.Equals(.SupportFunction) Then
                 Return False
             End If
+            If Me.Sensor Is Nothing OrElse .Sensor Is Nothing Then
+                If Me.Sensor IsNot .Sensor Then Return False
+            ElseIf Not Me.Sensor.Equals(.Sensor) Then
+                Return False
+            End If
             '拡張機能
             If Not Me.ExtensionFunction.Equals(.ExtensionFunction) Then
                 Return False
@@ -157,7 +163,7 @@ Public Class CDeviceDetailInfo
 
         End With
 
-        ' Reached only when all six compared members match.
+        ' Reached only when all seven compared members match.
         Return True
     End Function
 
