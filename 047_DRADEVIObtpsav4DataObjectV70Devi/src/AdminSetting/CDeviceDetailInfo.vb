@@ -58,8 +58,7 @@ Namespace AdminSetting
 #End Region
 
         ''' <summary>
-        ''' Sensor starts as Nothing and is left out of Copy and Equals. A copy always has Sensor
-        ''' Nothing, and two objects that differ only in Sensor compare equal.
+        ''' Sensor starts as Nothing. Copy and Equals handle a Nothing Sensor.
         ''' </summary>
         Private mySensor As DetailInfo.CSensor
         Public Property Sensor() As DetailInfo.CSensor
@@ -105,12 +104,13 @@ Namespace AdminSetting
 #Region "Method"
         Public Function Copy() As CDeviceDetailInfo
             Dim oCopy As New CDeviceDetailInfo
-            ' Every part but Sensor goes through its own Copy. Any of these properties set to
+            ' Every part goes through its own Copy. Any of these properties but Sensor set to
             ' Nothing makes this throw NullReferenceException.
             oCopy.DeviceGeneralInfo = Me.DeviceGeneralInfo.Copy
             oCopy.LoadingOption = Me.LoadingOption.Copy
             oCopy.ControllerInfList = Me.ControllerInfList.Copy
             oCopy.SupportFunction = Me.SupportFunction.Copy
+            If Me.Sensor IsNot Nothing Then oCopy.Sensor = Me.Sensor.Copy
             oCopy.ExtensionFunction = Me.ExtensionFunction.Copy
             oCopy.SystemConnection = Me.SystemConnection.Copy
             Return oCopy
@@ -128,6 +128,11 @@ Namespace AdminSetting
                 If Not Me.LoadingOption.Equals(.LoadingOption) Then Return False
                 If Not Me.ControllerInfList.Equals(.ControllerInfList) Then Return False
                 If Not Me.SupportFunction.Equals(.SupportFunction) Then Return False
+                If Me.Sensor Is Nothing OrElse .Sensor Is Nothing Then
+                    If Me.Sensor IsNot .Sensor Then Return False
+                ElseIf Not Me.Sensor.Equals(.Sensor) Then
+                    Return False
+                End If
                 If Not Me.ExtensionFunction.Equals(.ExtensionFunction) Then Return False
                 If Not Me.SystemConnection.Equals(.SystemConnection) Then Return False
             End With
