@@ -102,6 +102,7 @@ Namespace AdminSetting
                 .LoadingOption = Me.LoadingOption.Copy()
                 .ControllerInfList = Me.ControllerInfList.Copy()
                 .SupportFunction = Me.SupportFunction.Copy()
+                If Me.Sensor IsNot Nothing Then .Sensor = Me.Sensor.Copy()
                 .ExtensionFunction = Me.ExtensionFunction.Copy()
                 .SystemConnection = Me.SystemConnection.Copy()
             End With
@@ -118,6 +119,11 @@ Namespace AdminSetting
                 If Not Me.LoadingOption.Equals(objInfo.LoadingOption) Then Return False
                 If Not Me.ControllerInfList.Equals(objInfo.ControllerInfList) Then Return False
                 If Not Me.SupportFunction.Equals(objInfo.SupportFunction) Then Return False
+                If Me.Sensor Is Nothing OrElse objInfo.Sensor Is Nothing Then
+                    If Me.Sensor IsNot objInfo.Sensor Then Return False
+                ElseIf Not Me.Sensor.Equals(objInfo.Sensor) Then
+                    Return False
+                End If
                 If Not Me.ExtensionFunction.Equals(objInfo.ExtensionFunction) Then Return False
                 If Not Me.SystemConnection.Equals(objInfo.SystemConnection) Then Return False
             End With
