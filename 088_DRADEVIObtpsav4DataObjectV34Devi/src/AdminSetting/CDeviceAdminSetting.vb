@@ -111,6 +111,7 @@ Namespace AdminSetting
                 .LoadingOption = Me.LoadingOption.Copy
                 .ControllerInfList = Me.ControllerInfList.Copy
                 .SupportFunction = Me.SupportFunction.Copy
+                If Me.Sensor IsNot Nothing Then .Sensor = Me.Sensor.Copy
                 .ExtensionFunction = Me.ExtensionFunction
             End With
 
@@ -134,6 +135,8 @@ Namespace AdminSetting
                     (Me.LoadingOption.Equals(.LoadingOption) = False) OrElse _
                     (Me.ControllerInfList.Equals(.ControllerInfList) = False) OrElse _
                     (Me.SupportFunction.Equals(.SupportFunction) = False) OrElse _
+                    ((Me.Sensor Is Nothing) <> (.Sensor Is Nothing)) OrElse _
+                    (Me.Sensor IsNot Nothing AndAlso .Sensor IsNot Nothing AndAlso Me.Sensor.Equals(.Sensor) = False) OrElse _
                     (Me.ExtensionFunction.Equals(.ExtensionFunction) = False)) Then
 
                     Return False
