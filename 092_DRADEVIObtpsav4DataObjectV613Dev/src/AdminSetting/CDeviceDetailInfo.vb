@@ -77,7 +77,7 @@ Namespace AdminSetting
 
         ''' <summary>
         ''' Each part is replaced by its own Copy, so the result shares no part objects with this
-        ''' instance. Sensor is not copied and stays Nothing on the result. All six copied parts
+        ''' instance. A Nothing Sensor stays Nothing; the six other parts
         ''' must be non-Nothing here.
         ''' </summary>
         Public Function Copy() As CDeviceDetailInfo
@@ -86,15 +86,15 @@ Namespace AdminSetting
             objInfo.LoadingOption = Me.LoadingOption.Copy()
             objInfo.ControllerInfList = Me.ControllerInfList.Copy()
             objInfo.SupportFunction = Me.SupportFunction.Copy()
+            If Me.Sensor IsNot Nothing Then objInfo.Sensor = Me.Sensor.Copy()
             objInfo.ExtensionFunction = Me.ExtensionFunction.Copy()
             objInfo.SystemConnection = Me.SystemConnection.Copy()
             Return objInfo
         End Function
 
         ''' <summary>
-        ''' Compares the six parts in declaration order and stops at the first mismatch. Sensor is
-        ''' not compared, so instances that differ only in Sensor count as equal. objInfo and every
-        ''' compared part must not be Nothing.
+        ''' Compares the parts in declaration order and stops at the first mismatch. objInfo and
+        ''' every compared part but Sensor must not be Nothing.
         ''' </summary>
         Public Function Equals(ByVal objInfo As CDeviceDetailInfo) As Boolean
             With objInfo
@@ -108,6 +108,11 @@ Namespace AdminSetting
                     Return False
                 End If
                 If (Me.SupportFunction.Equals(.SupportFunction) = False) Then
+                    Return False
+                End If
+                If Me.Sensor Is Nothing OrElse .Sensor Is Nothing Then
+                    If Me.Sensor IsNot .Sensor Then Return False
+                ElseIf (Me.Sensor.Equals(.Sensor) = False) Then
                     Return False
                 End If
                 If (Me.ExtensionFunction.Equals(.ExtensionFunction) = False) Then
