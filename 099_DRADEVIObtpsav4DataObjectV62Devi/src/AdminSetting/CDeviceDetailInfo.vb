@@ -74,7 +74,7 @@ Namespace AdminSetting
         End Property
 
         ''' <summary>
-        ''' Sensor is left out, so the copy's Sensor stays Nothing whatever this instance holds.
+        ''' A Nothing Sensor stays Nothing on the copy.
         ''' Every other part must be non-Nothing, or this throws NullReferenceException.
         ''' </summary>
         Public Function Copy() As CDeviceDetailInfo
@@ -87,6 +87,7 @@ Namespace AdminSetting
                 .LoadingOption = LoadingOption.Copy
                 .ControllerInfList = ControllerInfList.Copy
                 .SupportFunction = SupportFunction.Copy
+                If Sensor IsNot Nothing Then .Sensor = Sensor.Copy
                 .ExtensionFunction = ExtensionFunction.Copy
                 .SystemConnection = SystemConnection.Copy
             End With
@@ -95,7 +96,6 @@ Namespace AdminSetting
 
 
         ''' <summary>
-        ''' Sensor is not compared, so two instances that differ only in Sensor count as equal.
         ''' objInfo must not be Nothing. The check returns at the first part that differs.
         ''' </summary>
         Public Function Equals(ByVal objInfo As CDeviceDetailInfo) As Boolean
@@ -111,6 +111,11 @@ Namespace AdminSetting
                     Return False
                 End If
                 If SupportFunction.Equals(.SupportFunction) = False Then
+                    Return False
+                End If
+                If Sensor Is Nothing OrElse .Sensor Is Nothing Then
+                    If Sensor IsNot .Sensor Then Return False
+                ElseIf Sensor.Equals(.Sensor) = False Then
                     Return False
                 End If
                 If ExtensionFunction.Equals(.ExtensionFunction) = False Then
