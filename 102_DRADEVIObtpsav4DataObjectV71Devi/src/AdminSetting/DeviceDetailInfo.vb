@@ -116,6 +116,7 @@ Namespace AdminSetting
             objNewData.LoadingOption = Me.LoadingOption.Copy()
             objNewData.ControllerInfList = Me.ControllerInfList.Copy()
             objNewData.SupportFunction = Me.SupportFunction.Copy()
+            If Me.Sensor IsNot Nothing Then objNewData.Sensor = Me.Sensor.Copy()
             objNewData.ExtensionFunction = Me.ExtensionFunction.Copy()
             objNewData.SystemConnection = Me.SystemConnection.Copy()
 
@@ -147,6 +148,11 @@ Namespace AdminSetting
             End If
 
             If Not Me.SupportFunction.Equals(TypeWork.SupportFunction) Then
+                Return False
+            End If
+            If Me.Sensor Is Nothing OrElse TypeWork.Sensor Is Nothing Then
+                If Me.Sensor IsNot TypeWork.Sensor Then Return False
+            ElseIf Not Me.Sensor.Equals(TypeWork.Sensor) Then
                 Return False
             End If
 
