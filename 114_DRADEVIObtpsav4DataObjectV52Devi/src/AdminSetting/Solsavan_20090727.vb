@@ -163,6 +163,7 @@ Namespace AdminSetting
                 .LoadingOption = LoadingOption.Copy
                 .ControllerInfList = ControllerInfList.Copy
                 .SupportFunction = SupportFunction.Copy
+                If Sensor IsNot Nothing Then .Sensor = Sensor.Copy
                 .ExtensionFunction = ExtensionFunction.Copy
                 .SystemConnection = SystemConnection.Copy
             End With
@@ -185,6 +186,11 @@ Namespace AdminSetting
                 If Not LoadingOption.Equals(.LoadingOption) Then Return False
                 If Not ControllerInfList.Equals(.ControllerInfList) Then Return False
                 If Not SupportFunction.Equals(.SupportFunction) Then Return False
+                If Sensor Is Nothing OrElse .Sensor Is Nothing Then
+                    If Sensor IsNot .Sensor Then Return False
+                ElseIf Not Sensor.Equals(.Sensor) Then
+                    Return False
+                End If
                 If Not ExtensionFunction.Equals(.ExtensionFunction) Then Return False
                 If Not SystemConnection.Equals(.SystemConnection) Then Return False
             End With
