@@ -142,6 +142,7 @@ Namespace AdminSetting
                 .LoadingOption = LoadingOption.Copy
                 .ControllerInfList = ControllerInfList.Copy
                 .SupportFunction = SupportFunction.Copy
+                If Sensor IsNot Nothing Then .Sensor = Sensor.Copy
                 .ExtensionFunction = ExtensionFunction
             End With
             Return objInfo
@@ -168,6 +169,11 @@ Namespace AdminSetting
                     Return False
                 End If
                 If Not SupportFunction.Equals(.SupportFunction) Then
+                    Return False
+                End If
+                If Sensor Is Nothing OrElse .Sensor Is Nothing Then
+                    If Sensor IsNot .Sensor Then Return False
+                ElseIf Not Sensor.Equals(.Sensor) Then
                     Return False
                 End If
                 If Not ExtensionFunction.Equals(.ExtensionFunction) Then
