@@ -9,8 +9,7 @@ Public Class CDeviceDetailInfo
     Private myControllerInfList As New DetailInfo.CControllerInfList
     Private mySupportFunction As New DetailInfo.CSupportFunction
     ''' <summary>
-    ''' Sensor starts as Nothing, and Copy and Equals never touch it. A copy always has Sensor as
-    ''' Nothing, and two instances that differ only in Sensor compare equal.
+    ''' Sensor starts as Nothing. Copy and Equals handle a Nothing Sensor.
     ''' </summary>
     Private mySensor As DetailInfo.CSensor
     Private myExtensionFunction As New DetailInfo.CExtensionFunction
@@ -91,6 +90,7 @@ Public Class CDeviceDetailInfo
             .LoadingOption = Me.LoadingOption.Copy()
             .ControllerInfList = Me.ControllerInfList.Copy()
             .SupportFunction = Me.SupportFunction.Copy()
+            If Me.Sensor IsNot Nothing Then .Sensor = Me.Sensor.Copy()
             .ExtensionFunction = Me.ExtensionFunction.Copy()
             .SystemConnection = Me.SystemConnection.Copy()
         End With
@@ -107,6 +107,11 @@ Public Class CDeviceDetailInfo
             If (Me.LoadingOption.Equals(.LoadingOption) = False) Then Return False
             If (Me.ControllerInfList.Equals(.ControllerInfList) = False) Then Return False
             If (Me.SupportFunction.Equals(.SupportFunction) = False) Then Return False
+            If Me.Sensor Is Nothing OrElse .Sensor Is Nothing Then
+                If Me.Sensor IsNot .Sensor Then Return False
+            ElseIf (Me.Sensor.Equals(.Sensor) = False) Then
+                Return False
+            End If
             If (Me.ExtensionFunction.Equals(.ExtensionFunction) = False) Then Return False
             If (Me.SystemConnection.Equals(.SystemConnection) = False) Then Return False
         End With
