@@ -135,6 +135,7 @@ Namespace AdminSetting
                 .LoadingOption = Me.LoadingOption.Copy
                 .ControllerInfList = Me.ControllerInfList.Copy
                 .SupportFunction = Me.SupportFunction.Copy
+                If Me.Sensor IsNot Nothing Then .Sensor = Me.Sensor.Copy
                 .ExtensionFunction = Me.ExtensionFunction.Copy
                 .SystemConnection = Me.SystemConnection.Copy
             End With
@@ -162,6 +163,11 @@ Namespace AdminSetting
                 If Not Me.ControllerInfList.Equals(.ControllerInfList) Then Return False
                 'サポート機能情報
                 If Not Me.SupportFunction.Equals(.SupportFunction) Then Return False
+                If Me.Sensor Is Nothing OrElse .Sensor Is Nothing Then
+                    If Me.Sensor IsNot .Sensor Then Return False
+                ElseIf Not Me.Sensor.Equals(.Sensor) Then
+                    Return False
+                End If
                 '拡張機能情報
                 If Not Me.ExtensionFunction.Equals(.ExtensionFunction) Then Return False
                 'システム設定
