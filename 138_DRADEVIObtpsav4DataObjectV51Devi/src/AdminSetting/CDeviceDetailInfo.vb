@@ -53,8 +53,8 @@ Namespace AdminSetting
         End Property
 
         ''' <summary>
-        ''' Unlike the other members, Sensor starts as Nothing and is left out of Copy and Equals. A
-        ''' copy has no Sensor, and two objects that differ only in Sensor compare equal.
+        ''' Unlike the other members, Sensor starts as Nothing. Copy and Equals handle a Nothing
+        ''' Sensor.
         ''' </summary>
         Private mySensor As CSensor
         Public Property Sensor() As CSensor
@@ -94,8 +94,8 @@ Namespace AdminSetting
         End Sub
 
         ''' <summary>
-        ''' Builds the copy from each member's own Copy, in property order. Sensor is not carried
-        ''' over.
+        ''' Builds the copy from each member's own Copy, in property order. A Nothing Sensor
+        ''' stays Nothing.
         ''' </summary>
         Public Function Copy() As CDeviceDetailInfo
             Dim objCopy As New CDeviceDetailInfo
@@ -104,6 +104,7 @@ Namespace AdminSetting
                 .LoadingOption = LoadingOption.Copy
                 .ControllerInfList = ControllerInfList.Copy
                 .SupportFunction = SupportFunction.Copy
+                If Sensor IsNot Nothing Then .Sensor = Sensor.Copy
                 .ExtensionFunction = ExtensionFunction.Copy
                 .SystemConnection = SystemConnection.Copy
             End With
@@ -131,6 +132,11 @@ Namespace AdminSetting
                 End If
 
                 If SupportFunction.Equals(.SupportFunction) = False Then
+                    Return False
+                End If
+                If Sensor Is Nothing OrElse .Sensor Is Nothing Then
+                    If Sensor IsNot .Sensor Then Return False
+                ElseIf Sensor.Equals(.Sensor) = False Then
                     Return False
                 End If
 
