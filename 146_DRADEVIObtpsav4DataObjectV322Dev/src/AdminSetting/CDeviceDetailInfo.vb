@@ -93,6 +93,7 @@ Public Class CDeviceDetailInfo
             .LoadingOption = LoadingOption.Copy
             .ControllerInfList = ControllerInfList.Copy
             .SupportFunction = SupportFunction.Copy
+            If Sensor IsNot Nothing Then .Sensor = Sensor.Copy
             .ExtensionFunction = ExtensionFunction
         End With
 
@@ -112,6 +113,11 @@ Public Class CDeviceDetailInfo
             If LoadingOption.Equals(.LoadingOption) = False Then Return False
             If ControllerInfList.Equals(.ControllerInfList) = False Then Return False
             If SupportFunction.Equals(.SupportFunction) = False Then Return False
+            If Sensor Is Nothing OrElse .Sensor Is Nothing Then
+                If Sensor IsNot .Sensor Then Return False
+            ElseIf Sensor.Equals(.Sensor) = False Then
+                Return False
+            End If
             If ExtensionFunction.Equals(.ExtensionFunction) = False Then Return False
         End With
 
