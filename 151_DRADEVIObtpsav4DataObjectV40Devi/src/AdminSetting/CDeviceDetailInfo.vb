@@ -95,6 +95,7 @@ Namespace AdminSetting
                 .LoadingOption = Me.LoadingOption.Copy()
                 .ControllerInfList = ControllerInfList.Copy()
                 .SupportFunction = SupportFunction.Copy()
+                If Sensor IsNot Nothing Then .Sensor = Sensor.Copy()
                 .ExtensionFunction = ExtensionFunction
             End With
             Return objNew
@@ -115,6 +116,10 @@ Namespace AdminSetting
                 ElseIf Not ControllerInfList.Equals(.ControllerInfList) Then
                     Return False
                 ElseIf Not SupportFunction.Equals(.SupportFunction) Then
+                    Return False
+                ElseIf (Sensor Is Nothing) <> (.Sensor Is Nothing) Then
+                    Return False
+                ElseIf Sensor IsNot Nothing AndAlso Not Sensor.Equals(.Sensor) Then
                     Return False
                 ElseIf Not ExtensionFunction.Equals(.ExtensionFunction) Then
                     Return False
