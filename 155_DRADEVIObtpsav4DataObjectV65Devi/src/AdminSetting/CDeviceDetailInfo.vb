@@ -32,6 +32,7 @@ Namespace AdminSetting
 				.LoadingOption = Me.LoadingOption.Copy
 				.ControllerInfList = Me.ControllerInfList.Copy
 				.SupportFunction = Me.SupportFunction.Copy
+				If Me.Sensor IsNot Nothing Then .Sensor = Me.Sensor.Copy
 				.ExtensionFunction = Me.ExtensionFunction.Copy
 				.SystemConnection = Me.SystemConnection.Copy
 			End With
@@ -56,6 +57,11 @@ Namespace AdminSetting
 				If Not Me.LoadingOption.Equals(.LoadingOption) Then Exit Function
                 If Not Me.ControllerInfList.Equals(.ControllerInfList) Then Exit Function
                 If Not Me.SupportFunction.Equals(.SupportFunction) Then Exit Function
+                If Me.Sensor Is Nothing OrElse .Sensor Is Nothing Then
+                    If Me.Sensor IsNot .Sensor Then Exit Function
+                ElseIf Not Me.Sensor.Equals(.Sensor) Then
+                    Exit Function
+                End If
                 If Not Me.ExtensionFunction.Equals(.ExtensionFunction) Then Exit Function
                 If Not Me.SystemConnection.Equals(.SystemConnection) Then Exit Function
             End With
