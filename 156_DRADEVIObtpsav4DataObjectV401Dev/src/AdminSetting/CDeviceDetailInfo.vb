@@ -105,6 +105,7 @@ Public Class CDeviceDetailInfo
             .LoadingOption = Me.LoadingOption.Copy()
             .ControllerInfList = Me.ControllerInfList.Copy()
             .SupportFunction = Me.SupportFunction.Copy()
+            If Me.Sensor IsNot Nothing Then .Sensor = Me.Sensor.Copy()
             .ExtensionFunction = Me.ExtensionFunction
         End With
         Return objCopy
@@ -121,6 +122,11 @@ Public Class CDeviceDetailInfo
         If Me.LoadingOption.Equals(obj.LoadingOption) = False Then Return False
         If Me.ControllerInfList.Equals(obj.ControllerInfList) = False Then Return False
         If Me.SupportFunction.Equals(obj.SupportFunction) = False Then Return False
+        If Me.Sensor Is Nothing OrElse obj.Sensor Is Nothing Then
+            If Me.Sensor IsNot obj.Sensor Then Return False
+        ElseIf Me.Sensor.Equals(obj.Sensor) = False Then
+            Return False
+        End If
         If Me.ExtensionFunction.Equals(obj.ExtensionFunction) = False Then Return False
 
 
