@@ -132,12 +132,11 @@ Namespace AdminSetting
             ' own Copy.
             Dim objInfo As New CDeviceDetailInfo
             With objInfo
-                ' Sensor is not assigned, so the copy's Sensor stays Nothing whatever the source
-                ' holds.
-                .DeviceGeneralInfo = DeviceGeneralInfo.Copy
+                                .DeviceGeneralInfo = DeviceGeneralInfo.Copy
                 .LoadingOption = LoadingOption.Copy
                 .ControllerInfList = ControllerInfList.Copy
                 .SupportFunction = SupportFunction.Copy
+                If Sensor IsNot Nothing Then .Sensor = Sensor.Copy
                 .ExtensionFunction = ExtensionFunction.Copy
                 .SystemConnection = SystemConnection.Copy
             End With
@@ -152,8 +151,7 @@ Namespace AdminSetting
             ' If objInfo is Nothing, the first member access throws a NullReferenceException
             ' instead of returning False.
             With objInfo
-                ' Comparison stops at the first part that differs. Sensor is never compared, so
-                ' two objects whose sensors differ still count as equal. A call made through an
+                ' Comparison stops at the first part that differs. A call made through an
                 ' Object-typed reference goes to Object.Equals and skips this field-by-field
                 ' check.
                 If Not DeviceGeneralInfo.Equals(.DeviceGeneralInfo) Then Return False
@@ -163,6 +161,11 @@ Namespace AdminSetting
                 If Not ControllerInfList.Equals(.ControllerInfList) Then Return False
 
                 If Not SupportFunction.Equals(.SupportFunction) Then Return False
+                If Sensor Is Nothing OrElse .Sensor Is Nothing Then
+                    If Sensor IsNot .Sensor Then Return False
+                ElseIf Not Sensor.Equals(.Sensor) Then
+                    Return False
+                End If
 
                 If Not ExtensionFunction.Equals(.ExtensionFunction) Then Return False
 
