@@ -154,6 +154,11 @@ Namespace AdminSetting
 				If Not Me.SupportFunction.Equals(.SupportFunction) Then
 					Return False
 				End If
+				If Me.Sensor Is Nothing OrElse .Sensor Is Nothing Then
+					If Me.Sensor IsNot .Sensor Then Return False
+				ElseIf Not Me.Sensor.Equals(.Sensor) Then
+					Return False
+				End If
 
 				If Not Me.ExtensionFunction.Equals(.ExtensionFunction) Then
 					Return False
@@ -179,6 +184,7 @@ Namespace AdminSetting
 				.LoadingOption = Me.LoadingOption.Copy()
 				.ControllerInfList = Me.ControllerInfList.Copy()
 				.SupportFunction = Me.SupportFunction.Copy()
+				If Me.Sensor IsNot Nothing Then .Sensor = Me.Sensor.Copy()
 				.ExtensionFunction = Me.ExtensionFunction.Copy()
 				.SystemConnection = Me.SystemConnection.Copy()
 			End With
