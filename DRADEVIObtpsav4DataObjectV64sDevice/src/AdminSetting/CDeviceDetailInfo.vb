@@ -46,8 +46,7 @@ Namespace AdminSetting
         End Property
 
         ''' <summary>
-        ''' Sensor is neither copied by Copy nor compared by Equals. A copy therefore has Sensor
-        ''' Nothing, and two objects that differ only in Sensor compare equal.
+        ''' Sensor may be Nothing; Copy and Equals handle that.
         ''' </summary>
         Private mySensor As DetailInfo.CSensor
         Public Property Sensor() As DetailInfo.CSensor
@@ -105,6 +104,7 @@ Namespace AdminSetting
                 .LoadingOption = Me.LoadingOption.Copy()
                 .ControllerInfList = Me.ControllerInfList.Copy()
                 .SupportFunction = Me.SupportFunction.Copy()
+                If Me.Sensor IsNot Nothing Then .Sensor = Me.Sensor.Copy()
                 .ExtensionFunction = Me.ExtensionFunction.Copy()
                 .SystemConnection = Me.SystemConnection.Copy()
             End With
@@ -129,6 +129,11 @@ Namespace AdminSetting
                     Return False
                 End If
                 If Not Me.SupportFunction.Equals(.SupportFunction) Then
+                    Return False
+                End If
+                If Me.Sensor Is Nothing OrElse .Sensor Is Nothing Then
+                    If Me.Sensor IsNot .Sensor Then Return False
+                ElseIf Not Me.Sensor.Equals(.Sensor) Then
                     Return False
                 End If
                 If Not Me.ExtensionFunction.Equals(.ExtensionFunction) Then
