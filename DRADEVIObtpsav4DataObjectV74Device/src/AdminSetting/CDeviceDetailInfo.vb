@@ -89,6 +89,7 @@ Namespace AdminSetting
             objInfo.LoadingOption = Me.LoadingOption.Copy()
             objInfo.ControllerInfList = Me.ControllerInfList.Copy()
             objInfo.SupportFunction = Me.SupportFunction.Copy()
+            If Me.Sensor IsNot Nothing Then objInfo.Sensor = Me.Sensor.Copy()
             objInfo.ExtensionFunction = Me.ExtensionFunction.Copy()
             objInfo.SystemConnection = Me.SystemConnection.Copy()
             Return objInfo
@@ -105,6 +106,11 @@ Namespace AdminSetting
                 If Me.LoadingOption.Equals(.LoadingOption) = False Then Return False
                 If Me.ControllerInfList.Equals(.ControllerInfList) = False Then Return False
                 If Me.SupportFunction.Equals(.SupportFunction) = False Then Return False
+                If Me.Sensor Is Nothing OrElse .Sensor Is Nothing Then
+                    If Me.Sensor IsNot .Sensor Then Return False
+                ElseIf Me.Sensor.Equals(.Sensor) = False Then
+                    Return False
+                End If
                 If Me.ExtensionFunction.Equals(.ExtensionFunction) = False Then Return False
                 If Me.SystemConnection.Equals(.SystemConnection) = False Then Return False
             End With
