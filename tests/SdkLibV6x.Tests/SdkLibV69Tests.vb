@@ -46,11 +46,16 @@ Public Class SdkLibV69Tests
     End Sub
 
     <Fact>
-    Public Sub LoadReadsEachTsiEntryFromItsOwnElements()
+    Public Sub LoadGivesEachUserTsiEntryAndCopyProgramItsOwnValues()
         Dim controller As CLoadController = Load(DeviceInfo())
 
         Assert.True(controller.LoadResult, controller.LastError.ToString())
-        Assert.Equal({"", "Box"}, controller.Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Tsi.TsiList.Cast(Of Device.AdminSetting.Permanent.Parameter.CTsiSetting)().Select(Function(t) t.Destination).ToArray())
+        Dim data As Device.CDeviceData = controller.Device.DeviceDataB02
+        Dim users As Device.UserAuth.CUserInfo() = data.Authentication.UserCollection.Cast(Of Device.UserAuth.CUserInfo)().ToArray()
+        Assert.Equal(0, users(0).AuthCounter.TotalCounterList.Count)
+        Assert.Equal("42", users(1).AuthCounter.TotalCounterList(0).Count)
+        Assert.Equal({"1 On", "2 Off"}, data.DeviceAdminSetting.PermanentSetting.OperationLevel.ProtectCopyProgramList.Cast(Of Device.AdminSetting.Permanent.Parameter.CProtectCopyProgram)().Select(Function(p) p.KeyNo & " " & p.Lock).ToArray())
+        Assert.Equal({"", "Box"}, data.DeviceAdminSetting.PermanentSetting.Tsi.TsiList.Cast(Of Device.AdminSetting.Permanent.Parameter.CTsiSetting)().Select(Function(t) t.Destination).ToArray())
     End Sub
 
     <Fact>
