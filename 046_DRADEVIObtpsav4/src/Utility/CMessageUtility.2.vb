@@ -72,11 +72,11 @@ Namespace Utility
                             Next
                         End If
                         'Copy
-                        targetnodes = doc.SelectSingleNode("//AuthCounterList/AuthCounter/CopyCounterList")
+                        targetnodes = xn.SelectSingleNode("CopyCounterList")
                         If targetnodes IsNot Nothing Then
                             authcounter.CopyCounterList = Nothing
                             authcounter.CopyCounterList = New Parameter.CTypeCounterCollection
-                            Dim itemnodes As Xml.XmlNode = doc.SelectNodes("//AuthCounterList/AuthCounter/CopyCounterList").Item(iCounts)
+                            Dim itemnodes As Xml.XmlNode = targetnodes
                             Dim iItems As Integer = 0
                             For Each nodePart As Xml.XmlNode In itemnodes
                                 If nodePart.SelectSingleNode("Type") Is Nothing Then Continue For
@@ -89,11 +89,11 @@ Namespace Utility
                             Next
                         End If
                         'Print
-                        targetnodes = doc.SelectSingleNode("//AuthCounterList/AuthCounter/PrintCounterList")
+                        targetnodes = xn.SelectSingleNode("PrintCounterList")
                         If targetnodes IsNot Nothing Then
                             authcounter.PrintCounterList = Nothing
                             authcounter.PrintCounterList = New Parameter.CTypeCounterCollection
-                            Dim itemnodes As Xml.XmlNode = doc.SelectNodes("//AuthCounterList/AuthCounter/PrintCounterList").Item(iCounts)
+                            Dim itemnodes As Xml.XmlNode = targetnodes
                             Dim iItems As Integer = 0
                             For Each nodePart As Xml.XmlNode In itemnodes
                                 If nodePart.SelectSingleNode("Type") Is Nothing Then Continue For
@@ -106,11 +106,11 @@ Namespace Utility
                             Next
                         End If
                         'Scan/Fax
-                        targetnodes = doc.SelectSingleNode("//AuthCounterList/AuthCounter/ScanFaxCounterList")
+                        targetnodes = xn.SelectSingleNode("ScanFaxCounterList")
                         If targetnodes IsNot Nothing Then
                             authcounter.ScanFaxCounterList = Nothing
                             authcounter.ScanFaxCounterList = New Parameter.CTypeCounterCollection
-                            Dim itemnodes As Xml.XmlNode = doc.SelectNodes("//AuthCounterList/AuthCounter/ScanFaxCounterList").Item(iCounts)
+                            Dim itemnodes As Xml.XmlNode = targetnodes
                             Dim iItems As Integer = 0
                             For Each nodePart As Xml.XmlNode In itemnodes
                                 If nodePart.SelectSingleNode("Type") Is Nothing Then Continue For
@@ -136,11 +136,11 @@ Namespace Utility
                         End If
 
                         'OtherCounter
-                        targetnodes = doc.SelectSingleNode("//AuthCounterList/AuthCounter/OtherCounterList")
+                        targetnodes = xn.SelectSingleNode("OtherCounterList")
                         If targetnodes IsNot Nothing Then
                             authcounter.OtherCounterList = Nothing
                             authcounter.OtherCounterList = New Parameter.CTypeCounterCollection
-                            Dim itemnodes As Xml.XmlNode = doc.SelectNodes("//AuthCounterList/AuthCounter/OtherCounterList").Item(iCounts)
+                            Dim itemnodes As Xml.XmlNode = targetnodes
                             Dim iItems As Integer = 0
                             For Each nodePart As Xml.XmlNode In itemnodes
                                 If nodePart.SelectSingleNode("Type") Is Nothing Then Continue For
@@ -225,11 +225,11 @@ Namespace Utility
                             Next
                         End If
                         'Copy
-                        targetnodes = doc.SelectSingleNode("//TrackCounterList/TrackCounter/CopyCounterList")
+                        targetnodes = xn.SelectSingleNode("CopyCounterList")
                         If targetnodes IsNot Nothing Then
                             trackcounter.CopyCounterList = Nothing
                             trackcounter.CopyCounterList = New Parameter.CTypeCounterCollection
-                            Dim itemnodes As Xml.XmlNode = doc.SelectNodes("//TrackCounterList/TrackCounter/CopyCounterList").Item(iCounts)
+                            Dim itemnodes As Xml.XmlNode = targetnodes
                             Dim iItems As Integer = 0
                             For Each nodePart As Xml.XmlNode In itemnodes
                                 If nodePart.SelectSingleNode("Type") Is Nothing Then Continue For
@@ -242,11 +242,11 @@ Namespace Utility
                             Next
                         End If
                         'Print
-                        targetnodes = doc.SelectSingleNode("//TrackCounterList/TrackCounter/PrintCounterList")
+                        targetnodes = xn.SelectSingleNode("PrintCounterList")
                         If targetnodes IsNot Nothing Then
                             trackcounter.PrintCounterList = Nothing
                             trackcounter.PrintCounterList = New Parameter.CTypeCounterCollection
-                            Dim itemnodes As Xml.XmlNode = doc.SelectNodes("//TrackCounterList/TrackCounter/PrintCounterList").Item(iCounts)
+                            Dim itemnodes As Xml.XmlNode = targetnodes
                             Dim iItems As Integer = 0
                             For Each nodePart As Xml.XmlNode In itemnodes
                                 If nodePart.SelectSingleNode("Type") Is Nothing Then Continue For
@@ -259,11 +259,11 @@ Namespace Utility
                             Next
                         End If
                         'Scan/Fax
-                        targetnodes = doc.SelectSingleNode("//TrackCounterList/TrackCounter/ScanFaxCounterList")
+                        targetnodes = xn.SelectSingleNode("ScanFaxCounterList")
                         If targetnodes IsNot Nothing Then
                             trackcounter.ScanFaxCounterList = Nothing
                             trackcounter.ScanFaxCounterList = New Parameter.CTypeCounterCollection
-                            Dim itemnodes As Xml.XmlNode = doc.SelectNodes("//TrackCounterList/TrackCounter/ScanFaxCounterList").Item(iCounts)
+                            Dim itemnodes As Xml.XmlNode = targetnodes
                             Dim iItems As Integer = 0
                             For Each nodePart As Xml.XmlNode In itemnodes
                                 If nodePart.SelectSingleNode("Type") Is Nothing Then Continue For
@@ -289,11 +289,11 @@ Namespace Utility
                         End If
 
                         'OtherTrackCounter
-                        targetnodes = doc.SelectSingleNode("//TrackCounterList/TrackCounter/OtherTrackCounterList")
+                        targetnodes = xn.SelectSingleNode("OtherTrackCounterList")
                         If targetnodes IsNot Nothing Then
                             trackcounter.OtherTrackCounterList = Nothing
                             trackcounter.OtherTrackCounterList = New Parameter.CTypeCounterCollection
-                            Dim itemnodes As Xml.XmlNode = doc.SelectNodes("//TrackCounterList/TrackCounter/OtherTrackCounterList").Item(iCounts)
+                            Dim itemnodes As Xml.XmlNode = targetnodes
                             Dim iItems As Integer = 0
                             For Each nodePart As Xml.XmlNode In itemnodes
                                 If nodePart.SelectSingleNode("Type") Is Nothing Then Continue For
