@@ -94,14 +94,15 @@ Partial Public Class CMessageUtility
                         ' the end.
                         DNSServerData.Index = isNullStr(elm.SelectNodes("//Server/Index/text()", nsmgr).Item(DNSNamelist))
                         DNSServerData.IpAddress = isNullStr(elm.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(DNSNamelist))
-                        ' Priority is optional. Without its text node, Priority keeps the default
+                        ' Priority is optional. Without its text node in this Server, Priority keeps the default
                         ' of the new CDnsServer.
-                        If elm.SelectNodes("//Server/Priority/text()", nsmgr).Item(DNSNamelist) IsNot Nothing Then
-                            DNSServerData.Priority = isNullStr(elm.SelectNodes("//Server/Priority/text()", nsmgr).Item(DNSNamelist))
+                        If elm.SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing Then
+                            DNSServerData.Priority = isNullStr(elm.SelectSingleNode("Priority/text()", nsmgr))
                         End If
                         .DNSServerList.Add(DNSServerData.Copy)
                         DNSNamelist += 1
                     Next
+                    Dim DNSIpv4Count As Integer = DNSNamelist
                     '-----------DNSServerIpv6List設定
                     .DNSIpv6ServerList = Nothing
                     .DNSIpv6ServerList = New DataObjectV611.Device.AdminSetting.Network.Parameter.CDNSIpv6ServerList
@@ -116,7 +117,7 @@ Partial Public Class CMessageUtility
                         .DNSIpv6ServerList.Add(DNSServerData.Copy)
                         DNSNamelist += 1
                     Next
-                    For DNSNamelist = DNSNamelist To 7
+                    For DNSNamelist = DNSIpv4Count To 7
                         DNSServerData = New DataObjectV611.Device.AdminSetting.Network.Parameter.CDnsServer
                         .DNSServerList.Add(DNSServerData.Copy)
                     Next
@@ -386,8 +387,8 @@ Partial Public Class CMessageUtility
                         ' Winsnamelist picks this server's entry.
                         WinsServerData.Index = isNullStr(elm.SelectNodes("//Server/Index/text()", nsmgr).Item(Winsnamelist))
                         WinsServerData.IpAddress = isNullStr(elm.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(Winsnamelist))
-                        If elm.SelectNodes("//Server/Priority/text()", nsmgr).Item(Winsnamelist) IsNot Nothing Then
-                            WinsServerData.Priority = isNullStr(elm.SelectNodes("//Server/Priority/text()", nsmgr).Item(Winsnamelist))
+                        If elm.SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing Then
+                            WinsServerData.Priority = isNullStr(elm.SelectSingleNode("Priority/text()", nsmgr))
                         End If
                         .WinsServerList.Add(WinsServerData.Copy)
                         Winsnamelist += 1
