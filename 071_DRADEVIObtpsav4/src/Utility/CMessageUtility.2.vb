@@ -516,51 +516,50 @@ Partial Public Class CMessageUtility
                 Return False
             End If
 
-            DeviceNetworkSetting.WebDav.Enable = xmlDoc.SelectSingleNode("//Enable/text()").Value
+            DeviceNetworkSetting.WebDav.Enable = xmlErrorXML.SelectSingleNode(".//Enable/text()").Value
 
             ' These two fields are assigned unconditionally through isNullStr, even when their
             ' elements are absent. The Proxy, ChunkSend and VerificationStrength fields below are
             ' overwritten only when their text is present; otherwise the earlier values stay.
-            DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(xmlDoc.SelectSingleNode("//CertificationCharSet/text()"))
-            DeviceNetworkSetting.WebDav.TimeOut = isNullStr(xmlDoc.SelectSingleNode("//TimeOut/text()"))
+            DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(xmlErrorXML.SelectSingleNode(".//CertificationCharSet/text()"))
+            DeviceNetworkSetting.WebDav.TimeOut = isNullStr(xmlErrorXML.SelectSingleNode(".//TimeOut/text()"))
 
-            ' These paths start with //, so Proxy and VerificationStrength match anywhere in the
-            ' reply, not only under WebDavSetting.
-            If xmlDoc.SelectSingleNode("//Proxy/Password/text()") IsNot Nothing Then
-                DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(xmlDoc.SelectSingleNode("//Proxy/Password/text()"))
+            ' These paths are read under WebDavSetting only.
+            If xmlErrorXML.SelectSingleNode(".//Proxy/Password/text()") IsNot Nothing Then
+                DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(xmlErrorXML.SelectSingleNode(".//Proxy/Password/text()"))
             End If
-            If xmlDoc.SelectSingleNode("//Proxy/PasswordEnable/text()") IsNot Nothing Then
-                DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(xmlDoc.SelectSingleNode("//Proxy/PasswordEnable/text()"))
+            If xmlErrorXML.SelectSingleNode(".//Proxy/PasswordEnable/text()") IsNot Nothing Then
+                DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(xmlErrorXML.SelectSingleNode(".//Proxy/PasswordEnable/text()"))
             End If
-            If xmlDoc.SelectSingleNode("//Proxy/PortNo/text()") IsNot Nothing Then
-                DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(xmlDoc.SelectSingleNode("//Proxy/PortNo/text()"))
+            If xmlErrorXML.SelectSingleNode(".//Proxy/PortNo/text()") IsNot Nothing Then
+                DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(xmlErrorXML.SelectSingleNode(".//Proxy/PortNo/text()"))
             End If
-            If xmlDoc.SelectSingleNode("//Proxy/ServerAddress/text()") IsNot Nothing Then
-                DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(xmlDoc.SelectSingleNode("//Proxy/ServerAddress/text()"))
+            If xmlErrorXML.SelectSingleNode(".//Proxy/ServerAddress/text()") IsNot Nothing Then
+                DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(xmlErrorXML.SelectSingleNode(".//Proxy/ServerAddress/text()"))
             End If
-            If xmlDoc.SelectSingleNode("//Proxy/UserName/text()") IsNot Nothing Then
-                DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(xmlDoc.SelectSingleNode("//Proxy/UserName/text()"))
+            If xmlErrorXML.SelectSingleNode(".//Proxy/UserName/text()") IsNot Nothing Then
+                DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(xmlErrorXML.SelectSingleNode(".//Proxy/UserName/text()"))
             End If
 
 
-            If xmlDoc.SelectSingleNode("//ChunkSend/text()") IsNot Nothing Then
+            If xmlErrorXML.SelectSingleNode(".//ChunkSend/text()") IsNot Nothing Then
                 '対応ファーム情報がないが、とりあえず入れておく
-                DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(xmlDoc.SelectSingleNode("//ChunkSend/text()"))
+                DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(xmlErrorXML.SelectSingleNode(".//ChunkSend/text()"))
             End If
-            If xmlDoc.SelectSingleNode("//VerificationStrength/ExpirationDate/text()") IsNot Nothing Then
-                DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/ExpirationDate/text()"))
+            If xmlErrorXML.SelectSingleNode(".//VerificationStrength/ExpirationDate/text()") IsNot Nothing Then
+                DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = isNullStr(xmlErrorXML.SelectSingleNode(".//VerificationStrength/ExpirationDate/text()"))
             End If
-            If xmlDoc.SelectSingleNode("//VerificationStrength/CN/text()") IsNot Nothing Then
-                DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/CN/text()"))
+            If xmlErrorXML.SelectSingleNode(".//VerificationStrength/CN/text()") IsNot Nothing Then
+                DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(xmlErrorXML.SelectSingleNode(".//VerificationStrength/CN/text()"))
             End If
-            If xmlDoc.SelectSingleNode("//VerificationStrength/KeyDirections/text()") IsNot Nothing Then
-                DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/KeyDirections/text()"))
+            If xmlErrorXML.SelectSingleNode(".//VerificationStrength/KeyDirections/text()") IsNot Nothing Then
+                DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = isNullStr(xmlErrorXML.SelectSingleNode(".//VerificationStrength/KeyDirections/text()"))
             End If
-            If xmlDoc.SelectSingleNode("//VerificationStrength/Chain/text()") IsNot Nothing Then
-                DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/Chain/text()"))
+            If xmlErrorXML.SelectSingleNode(".//VerificationStrength/Chain/text()") IsNot Nothing Then
+                DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(xmlErrorXML.SelectSingleNode(".//VerificationStrength/Chain/text()"))
             End If
-            If xmlDoc.SelectSingleNode("//VerificationStrength/LapseConfirmation/text()") IsNot Nothing Then
-                DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/LapseConfirmation/text()"))
+            If xmlErrorXML.SelectSingleNode(".//VerificationStrength/LapseConfirmation/text()") IsNot Nothing Then
+                DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = isNullStr(xmlErrorXML.SelectSingleNode(".//VerificationStrength/LapseConfirmation/text()"))
             End If
 
             Return True

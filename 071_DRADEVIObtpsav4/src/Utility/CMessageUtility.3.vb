@@ -696,12 +696,13 @@ Namespace Utility
               DnsServer.IpAddress = isNullStr(XmlNodeIpv4.SelectNodes("//Server/IpAddress/text()", xmlNs).Item(list))
               ' Priority is assigned only when that text node exists. Otherwise the new CDnsServer
               ' keeps whatever default it has.
-              If XmlNodeIpv4.SelectNodes("//Server/Priority/text()", xmlNs).Item(list) IsNot Nothing Then
-                DnsServer.Priority = isNullStr(XmlNodeIpv4.SelectNodes("//Server/Priority/text()", xmlNs).Item(list))
+              If XmlNodeIpv4.SelectSingleNode("Priority/text()", xmlNs) IsNot Nothing Then
+                DnsServer.Priority = isNullStr(XmlNodeIpv4.SelectSingleNode("Priority/text()", xmlNs))
               End If
               .DNSServerList.Add(DnsServer.Copy)
               list = list + 1
             Next
+            Dim dnsIpv4Count As Integer = list
 
             ' IPv6の DNSサーバー設定
             .DNSIpv6ServerList = Nothing
@@ -718,7 +719,7 @@ Namespace Utility
             Next
 
             ' リストが8に満たない場合、補完する。
-            For list = list To 7
+            For list = dnsIpv4Count To 7
               DnsServer = New Network.Parameter.CDnsServer
               .DNSServerList.Add(DnsServer.Copy)
             Next

@@ -92,8 +92,8 @@ Namespace Utility
             WinsServer.IpAddress = isNullStr(node.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(I))
             ' Priority is optional; when a Server has none, the value set by the CWinsServer
             ' constructor stays.
-            If node.SelectNodes("//Server/Priority/text()", nsmgr).Item(I) Is Nothing = False Then
-              WinsServer.Priority = isNullStr(node.SelectNodes("//Server/Priority/text()", nsmgr).Item(I))
+            If node.SelectSingleNode("Priority/text()", nsmgr) Is Nothing = False Then
+              WinsServer.Priority = isNullStr(node.SelectSingleNode("Priority/text()", nsmgr))
             End If
             Wins.WinsServerList.Add(WinsServer.Copy)
             I = I + 1
@@ -471,43 +471,43 @@ Namespace Utility
         ' NextJobReset, ScanDisplay and SystemAutoReset follow the same pattern.
         If xmlNode Is Nothing = False Then
 
-          xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AddressType")
+          xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AddressType/text()")
           If xmlNode Is Nothing = False Then
             'FAXモード設定の宛先種別表示
             Panel.FaxDisplay.AddressType = xmlNode.Value
           End If
 
-          xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay")
+          xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay/text()")
           If xmlNode Is Nothing = False Then
             'FAXモード設定のFAX通信成功時に受信画面の自動切り替え
             Panel.FaxDisplay.AutoChangeReceiveDisplay = xmlNode.Value
           End If
 
-          xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay")
+          xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay/text()")
           If xmlNode Is Nothing = False Then
             'FAXモード設定のDB送信完了後に送信画面の自動切り替え
             Panel.FaxDisplay.AutoChangeSendDisplay = xmlNode.Value
           End If
 
-          xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Display")
+          xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Display/text()")
           If xmlNode Is Nothing = False Then
             'FAXモード設定の表示モード（ACC)
             Panel.FaxDisplay.Display = xmlNode.Value
           End If
 
-          xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Page")
+          xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Page/text()")
           If xmlNode Is Nothing = False Then
             'FAXモード設定の表示ページ（ACC)
             Panel.FaxDisplay.Page = xmlNode.Value
           End If
 
-          xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/SearchKey")
+          xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/SearchKey/text()")
           If xmlNode Is Nothing = False Then
             'FAXモード設定の電話帳検索キー
             Panel.FaxDisplay.SearchKey = xmlNode.Value
           End If
 
-          xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/WellUse")
+          xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/WellUse/text()")
           If xmlNode Is Nothing = False Then
             'FAXモード設定の"Enter"キー設定
             Panel.FaxDisplay.WellUse = xmlNode.Value
@@ -519,19 +519,19 @@ Namespace Utility
         xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode")
         If xmlNode Is Nothing = False Then
 
-          xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Copy")
+          xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Copy/text()")
           If xmlNode Is Nothing = False Then
             ' 機能初期モード設定のコピー
             Panel.InitialMode.CopyInfo = xmlNode.Value
           End If
 
-          xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Fax")
+          xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Fax/text()")
           If xmlNode Is Nothing = False Then
             '機能初期モード設定のFAX設定
             Panel.InitialMode.Fax = xmlNode.Value
           End If
 
-          xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Scan")
+          xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Scan/text()")
           If xmlNode Is Nothing = False Then
             '機能初期モード設定のスキャン
             Panel.InitialMode.Scan = xmlNode.Value
@@ -543,19 +543,19 @@ Namespace Utility
         xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset")
         If xmlNode Is Nothing = False Then
 
-          xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Direction")
+          xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Direction/text()")
           If xmlNode Is Nothing = False Then
             '次のジョブへのリセット_原稿向き
             Panel.NextJobReset.Direction = xmlNode.Value
           End If
 
-          xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Send")
+          xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Send/text()")
           If xmlNode Is Nothing = False Then
             '次のジョブへのリセット_送り
             Panel.NextJobReset.Send = xmlNode.Value
           End If
 
-          xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Staple")
+          xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Staple/text()")
           If xmlNode Is Nothing = False Then
             '次のジョブへのリセット_ステイプル
             Panel.NextJobReset.Staple = xmlNode.Value
@@ -567,31 +567,31 @@ Namespace Utility
         xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay")
         If xmlNode Is Nothing = False Then
 
-          xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay")
+          xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay/text()")
           If xmlNode Is Nothing = False Then
             'スキャン表示設定_宛先種別表示
             Panel.ScanDisplay.AddressTypeDisplay = xmlNode.Value
           End If
 
-          xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Display")
+          xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Display/text()")
           If xmlNode Is Nothing = False Then
             'スキャン表示設定_表示モード（ACC）
             Panel.ScanDisplay.Display = xmlNode.Value
           End If
 
-          xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Page")
+          xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Page/text()")
           If xmlNode Is Nothing = False Then
             'スキャン表示設定_表示ページ（ACC）
             Panel.ScanDisplay.Page = xmlNode.Value
           End If
 
-          xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/SearchKey")
+          xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/SearchKey/text()")
           If xmlNode Is Nothing = False Then
             '電話帳検索キー
             Panel.ScanDisplay.SearchKey = xmlNode.Value
           End If
 
-          xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/WellUse")
+          xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/WellUse/text()")
           If xmlNode Is Nothing = False Then
             '"Enter"キーの設定
             Panel.ScanDisplay.WellUse = xmlNode.Value
@@ -603,19 +603,19 @@ Namespace Utility
         xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset")
         If xmlNode Is Nothing = False Then
 
-          xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo")
+          xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo/text()")
           If xmlNode Is Nothing = False Then
             '初期機能
             Panel.SystemAutoReset.DefaultInfo = xmlNode.Value
           End If
 
-          xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Enable")
+          xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Enable/text()")
           If xmlNode Is Nothing = False Then
             '機能動作無しの自動リセット[有効]のチェックボックス 
             Panel.SystemAutoReset.Enable = xmlNode.Value
           End If
 
-          xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Time")
+          xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Time/text()")
           If xmlNode Is Nothing = False Then
             '機能動作無しの自動リセット時間（コード）
             Panel.SystemAutoReset.Time = xmlNode.Value
@@ -732,63 +732,63 @@ Namespace Utility
 
         ' --- 取得した日時情報(PERMANENT)をメモリ領域に設定 - start -- 
 
-        xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/Year")
+        xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/Year/text()")
         '年
         If xmlNode Is Nothing = False Then
           SystemPermanentSetting.ComDateTime.Year = xmlNode.Value
         End If
 
-        xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/Month")
+        xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/Month/text()")
         '月
         If xmlNode Is Nothing = False Then
           SystemPermanentSetting.ComDateTime.Month = xmlNode.Value
         End If
 
-        xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/Day")
+        xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/Day/text()")
         '日
         If xmlNode Is Nothing = False Then
           SystemPermanentSetting.ComDateTime.Day = xmlNode.Value
         End If
 
-        xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/Hour")
+        xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/Hour/text()")
         '時間
         If xmlNode Is Nothing = False Then
           SystemPermanentSetting.ComDateTime.Hour = xmlNode.Value
         End If
 
-        xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/Minute")
+        xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/Minute/text()")
         '分
         If xmlNode Is Nothing = False Then
           SystemPermanentSetting.ComDateTime.Minute = xmlNode.Value
         End If
 
         'TimeZone2
-        xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Enable")
+        xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Enable/text()")
         If xmlNode Is Nothing = False Then
           ' ComDateTime.TimeZone2 and SummerTime must already exist on the object passed in; if
           ' either is Nothing, the assignment throws and the result is False.
           SystemPermanentSetting.ComDateTime.TimeZone2.Enable = xmlNode.Value
         End If
-        xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection")
+        xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection/text()")
         If xmlNode Is Nothing = False Then
           SystemPermanentSetting.ComDateTime.TimeZone2.GmtDirection = xmlNode.Value
         End If
-        xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Hour")
+        xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Hour/text()")
         If xmlNode Is Nothing = False Then
           SystemPermanentSetting.ComDateTime.TimeZone2.Hour = xmlNode.Value
         End If
-        xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Minute")
+        xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Minute/text()")
         If xmlNode Is Nothing = False Then
           SystemPermanentSetting.ComDateTime.TimeZone2.Minute = xmlNode.Value
         End If
 
-        xmlNode = xmlDoc.SelectSingleNode("//DateTime/SummerTime/Enable")
+        xmlNode = xmlDoc.SelectSingleNode("//DateTime/SummerTime/Enable/text()")
         'サマータイムを設定するにチェック
         If xmlNode Is Nothing = False Then
           SystemPermanentSetting.SummerTime.Enable = xmlNode.Value
         End If
 
-        xmlNode = xmlDoc.SelectSingleNode("//DateTime/SummerTime/Value")
+        xmlNode = xmlDoc.SelectSingleNode("//DateTime/SummerTime/Value/text()")
         'ありまたはなしのラジオ設定
         If xmlNode Is Nothing = False Then
           SystemPermanentSetting.SummerTime.Value = xmlNode.Value
@@ -862,8 +862,8 @@ Namespace Utility
         OperationLevel.ProtectCopyProgramList = New DataObjectV422.Device.AdminSetting.Permanent.Parameter.CProtectCopyProgramCollection()
         For Each node As XmlNode In nodeList1
           protectCopyProgram = New DataObjectV422.Device.AdminSetting.Permanent.Parameter.CProtectCopyProgram
-          protectCopyProgram.KeyNo = node.SelectSingleNode("//ProtectCopyProgram/KeyNo/text()", nsmgr).Value
-          protectCopyProgram.Lock = node.SelectSingleNode("//ProtectCopyProgram/Lock/text()", nsmgr).Value
+          protectCopyProgram.KeyNo = node.SelectSingleNode("KeyNo/text()", nsmgr).Value
+          protectCopyProgram.Lock = node.SelectSingleNode("Lock/text()", nsmgr).Value
           OperationLevel.ProtectCopyProgramList.Add(protectCopyProgram)
         Next
 

@@ -384,7 +384,7 @@ Namespace Utility
             Dim tmpFeedTray As DRADEVIO.bt.psa.v4.DataObjectV422.Device.AdminInfo.PartStatus.CFeedTrayStatus
             Try
                 Dim i As Integer = 0
-                Dim FeedTrayList As Xml.XmlNodeList = xd.SelectNodes("//OutputTrayStatusList/FeedTrayStatus")
+                Dim FeedTrayList As Xml.XmlNodeList = xd.SelectNodes("//FeedTrayStatusList/FeedTrayStatus")
                 ' The caller gets a new list object even when no elements match. In that case the
                 ' list is empty and the result is True.
                 FeedTrayStatusList = Nothing
@@ -436,7 +436,7 @@ Namespace Utility
                 ' Each matched element produces one entry. Status and Type are paired by position
                 ' across the whole document, and isNullStr receives Nothing when a child is
                 ' missing.
-                Dim OutputTrayList As Xml.XmlNodeList = xd.SelectNodes("//Toner/TonerStatusList/OutputTrayStatus")
+                Dim OutputTrayList As Xml.XmlNodeList = xd.SelectNodes("//OutputTrayStatusList/OutputTrayStatus")
                 OutputTrayStatusList = Nothing
                 OutputTrayStatusList = New DRADEVIO.bt.psa.v4.DataObjectV422.Device.AdminInfo.PartStatus.COutputTrayStatusList
 

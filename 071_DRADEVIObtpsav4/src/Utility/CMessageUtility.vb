@@ -425,9 +425,6 @@ Namespace Utility
                     SendJobInf.ScanConfiguration.IsThick = False
                     SendJobInf.ScanConfiguration.IsNegPosReverse = False
                     SendJobInf.ScanConfiguration.IsNoImageAreaErase = False
-                    ' Returning here means SendConfiguration is never read when the reply holds a
-                    ' ScanConfiguration that deserializes.
-                    Return True
                 Else
                     Return False
                 End If
