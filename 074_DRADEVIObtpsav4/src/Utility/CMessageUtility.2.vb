@@ -71,18 +71,15 @@ Namespace Utility
 
                             With trackLst.Item(index).TrackCounter
                                 xnNode = Nothing
-                                ' The presence check looks at any TrackCounter in the document,
-                                ' but the list is then taken by position i. If there are fewer
-                                ' lists than counters, Item(i) is Nothing and iterating it throws
-                                ' into the catch, returning 0 with earlier tracks already updated.
-                                xnNode = doc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterList")
+                                ' The presence check and the list taken below are this TrackCounter's own.
+                                xnNode = xnNodeChild.SelectSingleNode("TotalCounterList")
                                 If Not (xnNode Is Nothing) Then
                                     ' A new collection replaces the old one, so counters from an
                                     ' earlier call are dropped, not merged.
                                     .TotalCounterList = Nothing
                                     .TotalCounterList = New Device.UserAuth.Parameter.CTypeCounterCollection
 
-                                    xnTotal = doc.SelectNodes("//TrackCounterList/TrackCounter/TotalCounterList").Item(i)
+                                    xnTotal = xnNode
 
                                     ' get node to set track
                                     num = 0
@@ -106,14 +103,13 @@ Namespace Utility
 
 
                                 xnNode = Nothing
-                                ' The same positional rule as for the total list applies to the
-                                ' copy, print and scan/fax lists.
-                                xnNode = doc.SelectSingleNode("//TrackCounterList/TrackCounter/CopyCounterList")
+                                ' The same rule as for the total list applies to the copy, print and scan/fax lists.
+                                xnNode = xnNodeChild.SelectSingleNode("CopyCounterList")
                                 If Not (xnNode Is Nothing) Then
                                     .CopyCounterList = Nothing
                                     .CopyCounterList = New Device.UserAuth.Parameter.CTypeCounterCollection
 
-                                    xnCopy = doc.SelectNodes("//TrackCounterList/TrackCounter/CopyCounterList").Item(i)
+                                    xnCopy = xnNode
 
                                     ' get node to set track
                                     num = 0
@@ -133,12 +129,12 @@ Namespace Utility
                                 End If
 
                                 xnNode = Nothing
-                                xnNode = doc.SelectSingleNode("//TrackCounterList/TrackCounter/PrintCounterList")
+                                xnNode = xnNodeChild.SelectSingleNode("PrintCounterList")
                                 If Not (xnNode Is Nothing) Then
                                     .PrintCounterList = Nothing
                                     .PrintCounterList = New Device.UserAuth.Parameter.CTypeCounterCollection
 
-                                    xnPrint = doc.SelectNodes("//TrackCounterList/TrackCounter/PrintCounterList").Item(i)
+                                    xnPrint = xnNode
 
                                     ' get node to set track
                                     num = 0
@@ -158,12 +154,12 @@ Namespace Utility
                                 End If
 
                                 xnNode = Nothing
-                                xnNode = doc.SelectSingleNode("//TrackCounterList/TrackCounter/ScanFaxCounterList")
+                                xnNode = xnNodeChild.SelectSingleNode("ScanFaxCounterList")
                                 If Not (xnNode Is Nothing) Then
                                     .ScanFaxCounterList = Nothing
                                     .ScanFaxCounterList = New Device.UserAuth.Parameter.CTypeCounterCollection
 
-                                    xnScanFax = doc.SelectNodes("//TrackCounterList/TrackCounter/ScanFaxCounterList").Item(i)
+                                    xnScanFax = xnNode
 
                                     ' get node to set track
                                     num = 0
@@ -564,59 +560,58 @@ Namespace Utility
                 If xnNode Is Nothing Then
                     Return False
                 End If
-                ' //Enable matches the first Enable element in document order anywhere in the
-                ' reply.
-                DeviceNetworkSetting.WebDav.Enable = doc.SelectSingleNode("//Enable/text()").Value
+                ' Enable is read under WebDavSetting only.
+                DeviceNetworkSetting.WebDav.Enable = xnNode.SelectSingleNode(".//Enable/text()").Value
 
                 ' isNullStr receives Nothing when the element is absent or empty.
-                DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(doc.SelectSingleNode("//CertificationCharSet/text()"))
-                DeviceNetworkSetting.WebDav.TimeOut = isNullStr(doc.SelectSingleNode("//TimeOut/text()"))
+                DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(xnNode.SelectSingleNode(".//CertificationCharSet/text()"))
+                DeviceNetworkSetting.WebDav.TimeOut = isNullStr(xnNode.SelectSingleNode(".//TimeOut/text()"))
 
                 ' Password and PasswordEnable are checked on their text node, so an empty element
                 ' keeps the previous value. The fields below are checked on the element alone, so
                 ' an empty element passes Nothing to isNullStr.
-                If doc.SelectSingleNode("//Proxy/Password/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(doc.SelectSingleNode("//Proxy/Password/text()"))
+                If xnNode.SelectSingleNode(".//Proxy/Password/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(xnNode.SelectSingleNode(".//Proxy/Password/text()"))
                 End If
 
 
-                If doc.SelectSingleNode("//Proxy/PasswordEnable/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(doc.SelectSingleNode("//Proxy/PasswordEnable/text()"))
+                If xnNode.SelectSingleNode(".//Proxy/PasswordEnable/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(xnNode.SelectSingleNode(".//Proxy/PasswordEnable/text()"))
                 End If
 
-                If doc.SelectSingleNode("//Proxy/PortNo") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(doc.SelectSingleNode("//Proxy/PortNo/text()"))
+                If xnNode.SelectSingleNode(".//Proxy/PortNo") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(xnNode.SelectSingleNode(".//Proxy/PortNo/text()"))
                 End If
 
-                If doc.SelectSingleNode("//Proxy/ServerAddress") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(doc.SelectSingleNode("//Proxy/ServerAddress/text()"))
+                If xnNode.SelectSingleNode(".//Proxy/ServerAddress") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(xnNode.SelectSingleNode(".//Proxy/ServerAddress/text()"))
                 End If
 
-                If doc.SelectSingleNode("//Proxy/UserName") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(doc.SelectSingleNode("//Proxy/UserName/text()"))
+                If xnNode.SelectSingleNode(".//Proxy/UserName") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(xnNode.SelectSingleNode(".//Proxy/UserName/text()"))
                 End If
 
-                If doc.SelectSingleNode("//ChunkSend") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(doc.SelectSingleNode("//ChunkSend/text()"))
+                If xnNode.SelectSingleNode(".//ChunkSend") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(xnNode.SelectSingleNode(".//ChunkSend/text()"))
                 End If
 
-                If doc.SelectSingleNode("//VerificationStrength/ExpirationDate") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = isNullStr(doc.SelectSingleNode("//VerificationStrength/ExpirationDate/text()"))
+                If xnNode.SelectSingleNode(".//VerificationStrength/ExpirationDate") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = isNullStr(xnNode.SelectSingleNode(".//VerificationStrength/ExpirationDate/text()"))
                 End If
 
-                If doc.SelectSingleNode("//VerificationStrength/CN") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(doc.SelectSingleNode("//VerificationStrength/CN/text()"))
+                If xnNode.SelectSingleNode(".//VerificationStrength/CN") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(xnNode.SelectSingleNode(".//VerificationStrength/CN/text()"))
                 End If
 
-                If doc.SelectSingleNode("//VerificationStrength/KeyDirections") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = isNullStr(doc.SelectSingleNode("//VerificationStrength/KeyDirections/text()"))
+                If xnNode.SelectSingleNode(".//VerificationStrength/KeyDirections") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = isNullStr(xnNode.SelectSingleNode(".//VerificationStrength/KeyDirections/text()"))
                 End If
-                If doc.SelectSingleNode("//VerificationStrength/Chain") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(doc.SelectSingleNode("//VerificationStrength/Chain/text()"))
+                If xnNode.SelectSingleNode(".//VerificationStrength/Chain") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(xnNode.SelectSingleNode(".//VerificationStrength/Chain/text()"))
                 End If
 
-                If doc.SelectSingleNode("//VerificationStrength/LapseConfirmation") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = isNullStr(doc.SelectSingleNode("//VerificationStrength/LapseConfirmation/text()"))
+                If xnNode.SelectSingleNode(".//VerificationStrength/LapseConfirmation") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = isNullStr(xnNode.SelectSingleNode(".//VerificationStrength/LapseConfirmation/text()"))
                 End If
 
                 Return True

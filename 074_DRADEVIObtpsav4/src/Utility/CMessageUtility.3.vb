@@ -452,13 +452,14 @@ Partial Public Class CMessageUtility
 
                         ' Priority is set only when a matching text node exists, otherwise the new
                         ' CDnsServer keeps its initial value.
-                        If Not Item.SelectNodes("//Server/Priority/text()", namespaceMngr).Item(index) Is Nothing Then
-                            serveritem.Priority = isNullStr(Item.SelectNodes("//Server/Priority/text()", namespaceMngr).Item(index))
+                        If Not Item.SelectSingleNode("Priority/text()", namespaceMngr) Is Nothing Then
+                            serveritem.Priority = isNullStr(Item.SelectSingleNode("Priority/text()", namespaceMngr))
                         End If
 
                         .DNSServerList.Add(serveritem.Copy)
                         index += 1
                     Next Item
+                    Dim dnsIpv4Count As Integer = index
 
                     'DNS (IPv6)
                     .DNSIpv6ServerList = Nothing
@@ -482,7 +483,7 @@ Partial Public Class CMessageUtility
                     Next Item
 
                     '（既存動作踏襲）リストの歯抜け分を設定する
-                    For index = index To 7
+                    For index = dnsIpv4Count To 7
                         serveritem = New DRADEVIO.bt.psa.v4.DataObjectV55.Device.AdminSetting.Network.Parameter.CDnsServer
                         .DNSServerList.Add(serveritem.Copy)
                     Next

@@ -259,8 +259,8 @@ Partial Public Class CMessageUtility
                         oWins.IpAddress = isNullStr(serverNode.SelectNodes("//Server/IpAddress/text()", ns).Item(cnt))
                         ' Priority is optional. Without it, the new server keeps the Priority it
                         ' was created with.
-                        If Not serverNode.SelectNodes("//Server/Priority/text()", ns).Item(cnt) Is Nothing Then
-                            oWins.Priority = isNullStr(serverNode.SelectNodes("//Server/Priority/text()", ns).Item(cnt))
+                        If Not serverNode.SelectSingleNode("Priority/text()", ns) Is Nothing Then
+                            oWins.Priority = isNullStr(serverNode.SelectSingleNode("Priority/text()", ns))
                         End If
 
 
@@ -674,25 +674,25 @@ Partial Public Class CMessageUtility
             ' group updates only the values present in the reply.
             If Not node Is Nothing Then
 
-                node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AddressType")
+                node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AddressType/text()")
                 If Not node Is Nothing Then Panel.FaxDisplay.AddressType = node.Value
 
-                node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay")
+                node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay/text()")
                 If Not node Is Nothing Then Panel.FaxDisplay.AutoChangeReceiveDisplay = node.Value
 
-                node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay")
+                node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay/text()")
                 If Not node Is Nothing Then Panel.FaxDisplay.AutoChangeSendDisplay = node.Value
 
-                node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Display")
+                node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Display/text()")
                 If Not node Is Nothing Then Panel.FaxDisplay.Display = node.Value
 
-                node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Page")
+                node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Page/text()")
                 If Not node Is Nothing Then Panel.FaxDisplay.Page = node.Value
 
-                node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/SearchKey")
+                node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/SearchKey/text()")
                 If Not node Is Nothing Then Panel.FaxDisplay.SearchKey = node.Value
 
-                node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/WellUse")
+                node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/WellUse/text()")
                 If Not node Is Nothing Then Panel.FaxDisplay.WellUse = node.Value
 
             End If
@@ -705,13 +705,13 @@ Partial Public Class CMessageUtility
 
             node = xmlDoc.SelectSingleNode("//Panel/InitialMode")
             If Not node Is Nothing Then
-                node = xmlDoc.SelectSingleNode("//Panel/InitialMode/Copy")
+                node = xmlDoc.SelectSingleNode("//Panel/InitialMode/Copy/text()")
                 If Not node Is Nothing Then Panel.InitialMode.CopyInfo = node.Value
 
-                node = xmlDoc.SelectSingleNode("//Panel/InitialMode/Fax")
+                node = xmlDoc.SelectSingleNode("//Panel/InitialMode/Fax/text()")
                 If Not node Is Nothing Then Panel.InitialMode.Fax = node.Value
 
-                node = xmlDoc.SelectSingleNode("//Panel/InitialMode/Scan")
+                node = xmlDoc.SelectSingleNode("//Panel/InitialMode/Scan/text()")
                 If Not node Is Nothing Then Panel.InitialMode.Scan = node.Value
             End If
 
@@ -721,13 +721,13 @@ Partial Public Class CMessageUtility
             '　Staple：Enable/Disable
             node = xmlDoc.SelectSingleNode("//Panel/NextJobReset")
             If Not node Is Nothing Then
-                node = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Direction")
+                node = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Direction/text()")
                 If Not node Is Nothing Then Panel.NextJobReset.Direction = node.Value
 
-                node = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Send")
+                node = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Send/text()")
                 If Not node Is Nothing Then Panel.NextJobReset.Send = node.Value
 
-                node = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Staple")
+                node = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Staple/text()")
                 If Not node Is Nothing Then Panel.NextJobReset.Staple = node.Value
             End If
 
@@ -740,19 +740,19 @@ Partial Public Class CMessageUtility
             '　WellUse：Enable/Disable
             node = xmlDoc.SelectSingleNode("//Panel/ScanDisplay")
             If Not node Is Nothing Then
-                node = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay")
+                node = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay/text()")
                 If Not node Is Nothing Then Panel.ScanDisplay.AddressTypeDisplay = node.Value
 
-                node = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Display")
+                node = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Display/text()")
                 If Not node Is Nothing Then Panel.ScanDisplay.Display = node.Value
 
-                node = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Page")
+                node = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Page/text()")
                 If Not node Is Nothing Then Panel.ScanDisplay.Page = node.Value
 
-                node = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/SearchKey")
+                node = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/SearchKey/text()")
                 If Not node Is Nothing Then Panel.ScanDisplay.SearchKey = node.Value
 
-                node = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/WellUse")
+                node = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/WellUse/text()")
                 If Not node Is Nothing Then Panel.ScanDisplay.WellUse = node.Value
             End If
 
@@ -763,13 +763,13 @@ Partial Public Class CMessageUtility
 
             node = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset")
             If Not node Is Nothing Then
-                node = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo")
+                node = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo/text()")
                 If Not node Is Nothing Then Panel.SystemAutoReset.DefaultInfo = node.Value
 
-                node = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Enable")
+                node = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Enable/text()")
                 If Not node Is Nothing Then Panel.SystemAutoReset.Enable = node.Value
 
-                node = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Time")
+                node = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Time/text()")
                 If Not node Is Nothing Then Panel.SystemAutoReset.Time = node.Value
             End If
 

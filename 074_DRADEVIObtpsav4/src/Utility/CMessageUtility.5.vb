@@ -218,17 +218,16 @@ Namespace Utility
                 For Each Node In NodeList
                     GroupAffiliationApp = New CGroupAffiliationApp()
 
-                    ' Each field is optional, and a missing element leaves the property at its
-                    ' default. The element check and the text read both count matches across the
-                    ' whole document by nodeNO.
-                    If Not Node.SelectNodes("//GroupAffiliationApp/AppId", ns).Item(nodeNO) Is Nothing Then
-                        GroupAffiliationApp.AppId = Node.SelectNodes("//GroupAffiliationApp/AppId/text()", ns).Item(nodeNO).Value
+                    ' Each field is optional, and a missing or empty element in this entry leaves the
+                    ' property at its default.
+                    If Not Node.SelectSingleNode("AppId/text()", ns) Is Nothing Then
+                        GroupAffiliationApp.AppId = Node.SelectSingleNode("AppId/text()", ns).Value
                     End If
-                    If Not Node.SelectNodes("//GroupAffiliationApp/AppName", ns).Item(nodeNO) Is Nothing Then
-                        GroupAffiliationApp.AppName = Node.SelectNodes("//GroupAffiliationApp/AppName/text()", ns).Item(nodeNO).Value
+                    If Not Node.SelectSingleNode("AppName/text()", ns) Is Nothing Then
+                        GroupAffiliationApp.AppName = Node.SelectSingleNode("AppName/text()", ns).Value
                     End If
-                    If Not Node.SelectNodes("//GroupAffiliationApp/AppGroupIndex", ns).Item(nodeNO) Is Nothing Then
-                        GroupAffiliationApp.AppGroupIndex = Node.SelectNodes("//GroupAffiliationApp/AppGroupIndex/text()", ns).Item(nodeNO).Value
+                    If Not Node.SelectSingleNode("AppGroupIndex/text()", ns) Is Nothing Then
+                        GroupAffiliationApp.AppGroupIndex = Node.SelectSingleNode("AppGroupIndex/text()", ns).Value
                     End If
 
                     GroupAffiliationAppList.Add(GroupAffiliationApp)
@@ -497,57 +496,57 @@ Namespace Utility
                     Return False
                 End If
 
-                Node = doc.SelectSingleNode("//DateTime/Time/Year")
+                Node = doc.SelectSingleNode("//DateTime/Time/Year/text()")
                 If Not Node Is Nothing Then
                     SystemPermanentSetting.ComDateTime.Year = Node.Value
                 End If
 
-                Node = doc.SelectSingleNode("//DateTime/Time/Month")
+                Node = doc.SelectSingleNode("//DateTime/Time/Month/text()")
                 If Not Node Is Nothing Then
                     SystemPermanentSetting.ComDateTime.Month = Node.Value
                 End If
 
-                Node = doc.SelectSingleNode("//DateTime/Time/Day")
+                Node = doc.SelectSingleNode("//DateTime/Time/Day/text()")
                 If Not Node Is Nothing Then
                     SystemPermanentSetting.ComDateTime.Day = Node.Value
                 End If
 
-                Node = doc.SelectSingleNode("//DateTime/Time/Hour")
+                Node = doc.SelectSingleNode("//DateTime/Time/Hour/text()")
                 If Not Node Is Nothing Then
                     SystemPermanentSetting.ComDateTime.Hour = Node.Value
                 End If
 
-                Node = doc.SelectSingleNode("//DateTime/Time/Minute")
+                Node = doc.SelectSingleNode("//DateTime/Time/Minute/text()")
                 If Not Node Is Nothing Then
                     SystemPermanentSetting.ComDateTime.Minute = Node.Value
                 End If
 
-                Node = doc.SelectSingleNode("//DateTime/Time/TimeZone2/Enable")
+                Node = doc.SelectSingleNode("//DateTime/Time/TimeZone2/Enable/text()")
                 If Not Node Is Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Enable = Node.Value
                 End If
 
-                Node = doc.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection")
+                Node = doc.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection/text()")
                 If Not Node Is Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.GmtDirection = Node.Value
                 End If
 
-                Node = doc.SelectSingleNode("//DateTime/Time/TimeZone2/Hour")
+                Node = doc.SelectSingleNode("//DateTime/Time/TimeZone2/Hour/text()")
                 If Not Node Is Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Hour = Node.Value
                 End If
 
-                Node = doc.SelectSingleNode("//DateTime/Time/TimeZone2/Minute")
+                Node = doc.SelectSingleNode("//DateTime/Time/TimeZone2/Minute/text()")
                 If Not Node Is Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Minute = Node.Value
                 End If
 
-                Node = doc.SelectSingleNode("//DateTime/SummerTime/Enable")
+                Node = doc.SelectSingleNode("//DateTime/SummerTime/Enable/text()")
                 If Not Node Is Nothing Then
                     SystemPermanentSetting.SummerTime.Enable = Node.Value
                 End If
 
-                Node = doc.SelectSingleNode("//DateTime/SummerTime/Value")
+                Node = doc.SelectSingleNode("//DateTime/SummerTime/Value/text()")
                 If Not Node Is Nothing Then
                     SystemPermanentSetting.SummerTime.Value = Node.Value
                 End If
@@ -612,8 +611,8 @@ Namespace Utility
 
                 For Each TmpNode As XmlNode In NodeList
                     Dim ProtectCopyProgram As New CProtectCopyProgram()
-                    ProtectCopyProgram.KeyNo = TmpNode.SelectSingleNode("//ProtectCopyProgram/KeyNo/text()", ns).Value
-                    ProtectCopyProgram.Lock = TmpNode.SelectSingleNode("//ProtectCopyProgram/Lock/text()", ns).Value
+                    ProtectCopyProgram.KeyNo = TmpNode.SelectSingleNode("KeyNo/text()", ns).Value
+                    ProtectCopyProgram.Lock = TmpNode.SelectSingleNode("Lock/text()", ns).Value
                     OperationLevel.ProtectCopyProgramList.Add(ProtectCopyProgram)
 
                 Next

@@ -405,7 +405,7 @@ Namespace Utility
             Try
                 Dim num As Integer = 0
 
-                Dim node2 As XmlNodeList = xmlDoc.SelectNodes("//OutputTrayStatusList/FeedTrayStatus")
+                Dim node2 As XmlNodeList = xmlDoc.SelectNodes("//FeedTrayStatusList/FeedTrayStatus")
                 FeedTrayStatusList = Nothing
                 FeedTrayStatusList = New CFeedTrayStatusList
                 For Each node3 As XmlNode In node2
@@ -450,7 +450,7 @@ Namespace Utility
             Try
                 Dim num As Integer = 0
 
-                node3 = xmlDoc.SelectNodes("//Toner/TonerStatusList/OutputTrayStatus")
+                node3 = xmlDoc.SelectNodes("//OutputTrayStatusList/OutputTrayStatus")
                 OutputTrayStatusList = Nothing
                 ' After an exception, the new list holds the trays added before the failure and
                 ' the method returns False.

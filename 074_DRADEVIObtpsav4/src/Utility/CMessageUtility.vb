@@ -418,10 +418,6 @@ Partial Public Class CMessageUtility
                 SendJobInf.ScanConfiguration.IsThick = False
                 SendJobInf.ScanConfiguration.IsNegPosReverse = False
                 SendJobInf.ScanConfiguration.IsNoImageAreaErase = False
-                ' A present ScanConfiguration returns here, so SendConfiguration below is read
-                ' only when the reply has no ScanConfiguration.
-                Return True
-
             Else
 
                 Return False
@@ -534,7 +530,7 @@ Partial Public Class CMessageUtility
             Else
 
                 ' j counts every AuthCounter, matched or not, because it is the position used to
-                ' pick this entry's AuthNo and counter lists out of document-wide node lists.
+                ' pick this entry's AuthNo out of a document-wide node list.
                 j = 0  'node count
                 xtnodeList = m_xml.SelectNodes("//AuthCounterList/AuthCounter")
 
@@ -556,18 +552,15 @@ Partial Public Class CMessageUtility
                         ' userLst.
                         Dim xInt As Integer = CInt(htuserList.Item(msg))
                         With userLst.Item(xInt).AuthCounter
-                            ' Presence is tested across the whole reply, but Item(j) below expects
-                            ' every AuthCounter to have its own TotalCounterList. If the j-th one
-                            ' is missing, xtnode is Nothing, the next call throws and the method
-                            ' returns 0.
-                            MessageNode = m_xml.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterList")
+                            ' Presence is tested on this AuthCounter, and its own TotalCounterList is read below.
+                            MessageNode = Tnode.SelectSingleNode("TotalCounterList")
 
                             If Not MessageNode Is Nothing Then
                                 ' A list is replaced only when the reply holds that list type.
                                 ' Otherwise the user's previous counters stay.
                                 .TotalCounterList = Nothing
                                 .TotalCounterList = New Parameter.CTypeCounterCollection
-                                xtnode = m_xml.SelectNodes("//AuthCounterList/AuthCounter/TotalCounterList").Item(j)
+                                xtnode = MessageNode
                                 ctnodeList = xtnode.SelectNodes("TypeCounter")
                                 cnt = 0
                                 ' Walks the list's child nodes and skips those without a Type
@@ -584,11 +577,11 @@ Partial Public Class CMessageUtility
                                     cnt += 1
                                 Next
                             End If
-                            MessageNode = m_xml.SelectSingleNode("//AuthCounterList/AuthCounter/CopyCounterList")
+                            MessageNode = Tnode.SelectSingleNode("CopyCounterList")
                             If Not MessageNode Is Nothing Then
                                 .CopyCounterList = Nothing
                                 .CopyCounterList = New Parameter.CTypeCounterCollection
-                                xtnode = m_xml.SelectNodes("//AuthCounterList/AuthCounter/CopyCounterList").Item(j)
+                                xtnode = MessageNode
                                 ctnodeList = xtnode.SelectNodes("TypeCounter")
                                 cnt = 0
                                 For Each ctnode In xtnode
@@ -602,11 +595,11 @@ Partial Public Class CMessageUtility
                                     cnt += 1
                                 Next
                             End If
-                            MessageNode = m_xml.SelectSingleNode("//AuthCounterList/AuthCounter/PrintCounterList")
+                            MessageNode = Tnode.SelectSingleNode("PrintCounterList")
                             If Not MessageNode Is Nothing Then
                                 .PrintCounterList = Nothing
                                 .PrintCounterList = New Parameter.CTypeCounterCollection
-                                xtnode = m_xml.SelectNodes("//AuthCounterList/AuthCounter/PrintCounterList").Item(j)
+                                xtnode = MessageNode
                                 ctnodeList = xtnode.SelectNodes("TypeCounter")
                                 cnt = 0
                                 For Each ctnode In xtnode
@@ -621,12 +614,12 @@ Partial Public Class CMessageUtility
                                 Next
                             End If
 
-                            MessageNode = m_xml.SelectSingleNode("//AuthCounterList/AuthCounter/ScanFaxCounterList")
+                            MessageNode = Tnode.SelectSingleNode("ScanFaxCounterList")
                             If Not MessageNode Is Nothing Then
 
                                 .ScanFaxCounterList = Nothing
                                 .ScanFaxCounterList = New Parameter.CTypeCounterCollection
-                                xtnode = m_xml.SelectNodes("//AuthCounterList/AuthCounter/ScanFaxCounterList").Item(j)
+                                xtnode = MessageNode
                                 ctnodeList = xtnode.SelectNodes("TypeCounter")
                                 cnt = 0
                                 For Each ctnode In xtnode
