@@ -59,16 +59,15 @@ Namespace Utility
 
                         Dim trackOne As DataObjectV521.Device.UserAuth.Parameter.CTrackCounter = trackLst.Item(intTrackID).TrackCounter
 
-                        ' This existence check looks at any TrackCounter in the document, not only
-                        ' the current one.
-                        tmpNode = doc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterList")
+                        ' This existence check looks at the current TrackCounter only.
+                        tmpNode = node.SelectSingleNode("TotalCounterList")
                         If tmpNode IsNot Nothing Then
                             ' The list is rebuilt rather than merged, so counter types missing
                             ' from this message disappear from the account.
                             trackOne.TotalCounterList = Nothing
                             trackOne.TotalCounterList = New DataObjectV521.Device.UserAuth.Parameter.CTypeCounterCollection
                             'Loop for every TotalCounter.
-                            Dim copyNodes As XmlNode = doc.SelectNodes("//TrackCounterList/TrackCounter/TotalCounterList").Item(j)
+                            Dim copyNodes As XmlNode = tmpNode
                             Dim i As Integer = 0
                             For Each nod As XmlNode In copyNodes
                                 ' Children without a Type element are skipped. A child that has
@@ -85,13 +84,13 @@ Namespace Utility
                             Next
                         End If
 
-                        tmpNode = doc.SelectSingleNode("//TrackCounterList/TrackCounter/CopyCounterList")
+                        tmpNode = node.SelectSingleNode("CopyCounterList")
                         If tmpNode IsNot Nothing Then
                             ' The list is replaced, not merged, the same as the total counters.
                             trackOne.CopyCounterList = Nothing
                             trackOne.CopyCounterList = New DataObjectV521.Device.UserAuth.Parameter.CTypeCounterCollection
                             'Loop for every copy Counter.
-                            Dim copyNodes As XmlNode = doc.SelectNodes("//TrackCounterList/TrackCounter/CopyCounterList").Item(j)
+                            Dim copyNodes As XmlNode = tmpNode
                             Dim i As Integer = 0
                             For Each nod As XmlNode In copyNodes
                                 If nod.SelectSingleNode("Type") Is Nothing Then
@@ -106,13 +105,13 @@ Namespace Utility
                             Next
                         End If
 
-                        tmpNode = doc.SelectSingleNode("//TrackCounterList/TrackCounter/PrintCounterList")
+                        tmpNode = node.SelectSingleNode("PrintCounterList")
                         If tmpNode IsNot Nothing Then
                             ' The list is replaced, not merged.
                             trackOne.PrintCounterList = Nothing
                             trackOne.PrintCounterList = New DataObjectV521.Device.UserAuth.Parameter.CTypeCounterCollection
                             'Loop for every PrintCounter.
-                            Dim copyNodes As XmlNode = doc.SelectNodes("//TrackCounterList/TrackCounter/PrintCounterList").Item(j)
+                            Dim copyNodes As XmlNode = tmpNode
                             Dim i As Integer = 0
                             For Each nod As XmlNode In copyNodes
                                 If nod.SelectSingleNode("Type") Is Nothing Then
@@ -127,13 +126,13 @@ Namespace Utility
                             Next
                         End If
 
-                        tmpNode = doc.SelectSingleNode("//TrackCounterList/TrackCounter/ScanFaxCounterList")
+                        tmpNode = node.SelectSingleNode("ScanFaxCounterList")
                         If tmpNode IsNot Nothing Then
                             ' The list is replaced, not merged.
                             trackOne.ScanFaxCounterList = Nothing
                             trackOne.ScanFaxCounterList = New DataObjectV521.Device.UserAuth.Parameter.CTypeCounterCollection
                             'Loop for every ScanFaxCounter.
-                            Dim copyNodes As XmlNode = doc.SelectNodes("//TrackCounterList/TrackCounter/ScanFaxCounterList").Item(j)
+                            Dim copyNodes As XmlNode = tmpNode
                             Dim i As Integer = 0
                             For Each nod As XmlNode In copyNodes
                                 If nod.SelectSingleNode("Type") Is Nothing Then
@@ -488,61 +487,60 @@ Namespace Utility
                     Return False
                     Exit Function
                 End If
-                ' "//Enable" takes the first Enable element anywhere in the document, not only
-                ' inside WebDavSetting. It is required, and its absence gives False.
-                DeviceNetworkSetting.WebDav.Enable = doc.SelectSingleNode("//Enable/text()").Value
+                ' "Enable" is read under WebDavSetting only. It is required, and its absence gives False.
+                DeviceNetworkSetting.WebDav.Enable = tmpNode.SelectSingleNode(".//Enable/text()").Value
 
                 ' CertificationCharSet and TimeOut are assigned even when absent, so whatever
                 ' isNullStr returns for a missing node replaces the old value.
-                DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(doc.SelectSingleNode("//CertificationCharSet/text()"))
+                DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(tmpNode.SelectSingleNode(".//CertificationCharSet/text()"))
 
-                DeviceNetworkSetting.WebDav.TimeOut = isNullStr(doc.SelectSingleNode("//TimeOut/text()"))
+                DeviceNetworkSetting.WebDav.TimeOut = isNullStr(tmpNode.SelectSingleNode(".//TimeOut/text()"))
 
                 ' Proxy and VerificationStrength values are written only when present, so absent
-                ' ones keep their previous value. The paths are matched anywhere in the document.
-                If doc.SelectSingleNode("//Proxy/Password/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(doc.SelectSingleNode("//Proxy/Password/text()"))
+                ' ones keep their previous value. The paths are matched under WebDavSetting only.
+                If tmpNode.SelectSingleNode(".//Proxy/Password/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(tmpNode.SelectSingleNode(".//Proxy/Password/text()"))
                 End If
 
-                If doc.SelectSingleNode("//Proxy/PasswordEnable/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(doc.SelectSingleNode("//Proxy/PasswordEnable/text()"))
+                If tmpNode.SelectSingleNode(".//Proxy/PasswordEnable/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(tmpNode.SelectSingleNode(".//Proxy/PasswordEnable/text()"))
                 End If
 
-                If doc.SelectSingleNode("//Proxy/PortNo/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(doc.SelectSingleNode("//Proxy/PortNo/text()"))
+                If tmpNode.SelectSingleNode(".//Proxy/PortNo/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(tmpNode.SelectSingleNode(".//Proxy/PortNo/text()"))
                 End If
 
-                If doc.SelectSingleNode("//Proxy/ServerAddress/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(doc.SelectSingleNode("//Proxy/ServerAddress/text()"))
+                If tmpNode.SelectSingleNode(".//Proxy/ServerAddress/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(tmpNode.SelectSingleNode(".//Proxy/ServerAddress/text()"))
                 End If
 
-                If doc.SelectSingleNode("//Proxy/UserName/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(doc.SelectSingleNode("//Proxy/UserName/text()"))
+                If tmpNode.SelectSingleNode(".//Proxy/UserName/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(tmpNode.SelectSingleNode(".//Proxy/UserName/text()"))
                 End If
 
-                If doc.SelectSingleNode("//ChunkSend/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(doc.SelectSingleNode("//ChunkSend/text()"))
+                If tmpNode.SelectSingleNode(".//ChunkSend/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(tmpNode.SelectSingleNode(".//ChunkSend/text()"))
                 End If
 
-                If doc.SelectSingleNode("//VerificationStrength/ExpirationDate/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = isNullStr(doc.SelectSingleNode("//VerificationStrength/ExpirationDate/text()"))
+                If tmpNode.SelectSingleNode(".//VerificationStrength/ExpirationDate/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = isNullStr(tmpNode.SelectSingleNode(".//VerificationStrength/ExpirationDate/text()"))
 
                 End If
 
-                If doc.SelectSingleNode("//VerificationStrength/CN/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(doc.SelectSingleNode("//VerificationStrength/CN/text()"))
+                If tmpNode.SelectSingleNode(".//VerificationStrength/CN/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(tmpNode.SelectSingleNode(".//VerificationStrength/CN/text()"))
                 End If
 
-                If doc.SelectSingleNode("//VerificationStrength/KeyDirections/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = isNullStr(doc.SelectSingleNode("//VerificationStrength/KeyDirections/text()"))
+                If tmpNode.SelectSingleNode(".//VerificationStrength/KeyDirections/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = isNullStr(tmpNode.SelectSingleNode(".//VerificationStrength/KeyDirections/text()"))
                 End If
 
-                If doc.SelectSingleNode("//VerificationStrength/Chain/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(doc.SelectSingleNode("//VerificationStrength/Chain/text()"))
+                If tmpNode.SelectSingleNode(".//VerificationStrength/Chain/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(tmpNode.SelectSingleNode(".//VerificationStrength/Chain/text()"))
                 End If
 
-                If doc.SelectSingleNode("//VerificationStrength/LapseConfirmation/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = isNullStr(doc.SelectSingleNode("//VerificationStrength/LapseConfirmation/text()"))
+                If tmpNode.SelectSingleNode(".//VerificationStrength/LapseConfirmation/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = isNullStr(tmpNode.SelectSingleNode(".//VerificationStrength/LapseConfirmation/text()"))
                 End If
 
                 Return True

@@ -584,16 +584,15 @@ Namespace Utility
                             ' 1 and 2.
                             dns.Index = isNullStr(xNodeIpv4.SelectNodes("//Server/Index/text()", nsmgr).Item(i))
                             dns.IpAddress = isNullStr(xNodeIpv4.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(i))
-                            ' Item(i) counts Priority text nodes, not Server elements. It lines up
-                            ' with the i-th Server only while every earlier Server has Priority
-                            ' text. When no node is found, Priority keeps the value a new
-                            ' CDnsServer starts with.
-                            If Not xNodeIpv4.SelectNodes("//Server/Priority/text()", nsmgr).Item(i) Is Nothing Then
-                                dns.Priority = isNullStr(xNodeIpv4.SelectNodes("//Server/Priority/text()", nsmgr).Item(i))
+                            ' When this Server has no Priority text, Priority keeps the value a new CDnsServer
+                            ' starts with.
+                            If Not xNodeIpv4.SelectSingleNode("Priority/text()", nsmgr) Is Nothing Then
+                                dns.Priority = isNullStr(xNodeIpv4.SelectSingleNode("Priority/text()", nsmgr))
                             End If
                             .DNSServerList.Add(dns.Copy)
                             i = i + 1
                         Next
+                        Dim dnsIpv4Count As Integer = i
 
                         .DNSIpv6ServerList = Nothing
                         .DNSIpv6ServerList = New CDNSIpv6ServerList
@@ -609,10 +608,10 @@ Namespace Utility
                             .DNSIpv6ServerList.Add(dns.Copy)
                             i = i + 1
                         Next
-                        ' Adds one empty server to DNSServerList for each value from the current i
-                        ' up to 7. Both loops advance i once per pass, so with two Server elements
-                        ' i is 4 here and four entries are added. At 8 or more nothing is added.
-                        For i = i To 7
+                        ' Adds one empty server to DNSServerList for each value from the number of IPv4
+                        ' servers up to 7. With two Server elements six entries are added. At 8 or more
+                        ' nothing is added.
+                        For i = dnsIpv4Count To 7
                             dns = New CDnsServer
                             .DNSServerList.Add(dns.Copy)
                         Next

@@ -275,8 +275,8 @@ Namespace Utility
                             'IpAddress
                             winsServer.IpAddress = isNullStr(serverNode.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(j))
                             'Priority
-                            If (serverNode.SelectNodes("//Server/Priority/text()", nsmgr).Item(j) IsNot Nothing) Then
-                                winsServer.Priority = isNullStr(serverNode.SelectNodes("//Server/Priority/text()", nsmgr).Item(j))
+                            If (serverNode.SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing) Then
+                                winsServer.Priority = isNullStr(serverNode.SelectSingleNode("Priority/text()", nsmgr))
                             End If
 
                             .WinsServerList.Add(winsServer.Copy)
@@ -660,37 +660,37 @@ Namespace Utility
                     node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay")
                     If node IsNot Nothing Then
                         'AddressType
-                        node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AddressType")
+                        node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AddressType/text()")
                         If node IsNot Nothing Then
                             Panel.FaxDisplay.AddressType = node.Value
                         End If
                         'AutoChangeReceiveDisplay
-                        node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay")
+                        node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay/text()")
                         If node IsNot Nothing Then
                             Panel.FaxDisplay.AutoChangeReceiveDisplay = node.Value
                         End If
                         'AutoChangeSendDisplay
-                        node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay")
+                        node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay/text()")
                         If node IsNot Nothing Then
                             Panel.FaxDisplay.AutoChangeSendDisplay = node.Value
                         End If
                         'Display
-                        node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Display")
+                        node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Display/text()")
                         If node IsNot Nothing Then
                             Panel.FaxDisplay.Display = node.Value
                         End If
                         'Page
-                        node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Page")
+                        node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Page/text()")
                         If node IsNot Nothing Then
                             Panel.FaxDisplay.Page = node.Value
                         End If
                         'SearchKey
-                        node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/SearchKey")
+                        node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/SearchKey/text()")
                         If node IsNot Nothing Then
                             Panel.FaxDisplay.SearchKey = node.Value
                         End If
                         'WellUse
-                        node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/WellUse")
+                        node = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/WellUse/text()")
                         If node IsNot Nothing Then
                             Panel.FaxDisplay.WellUse = node.Value
                         End If
@@ -699,17 +699,17 @@ Namespace Utility
                     node = xmlDoc.SelectSingleNode("//Panel/InitialMode")
                     If node IsNot Nothing Then
                         'Copy
-                        node = xmlDoc.SelectSingleNode("//Panel/InitialMode/Copy")
+                        node = xmlDoc.SelectSingleNode("//Panel/InitialMode/Copy/text()")
                         If node IsNot Nothing Then
                             Panel.InitialMode.CopyInfo = node.Value
                         End If
                         'Fax
-                        node = xmlDoc.SelectSingleNode("//Panel/InitialMode/Fax")
+                        node = xmlDoc.SelectSingleNode("//Panel/InitialMode/Fax/text()")
                         If node IsNot Nothing Then
                             Panel.InitialMode.Fax = node.Value
                         End If
                         'Scan
-                        node = xmlDoc.SelectSingleNode("//Panel/InitialMode/Scan")
+                        node = xmlDoc.SelectSingleNode("//Panel/InitialMode/Scan/text()")
                         If node IsNot Nothing Then
                             Panel.InitialMode.Scan = node.Value
                         End If
@@ -718,17 +718,17 @@ Namespace Utility
                     node = xmlDoc.SelectSingleNode("//Panel/NextJobReset")
                     If node IsNot Nothing Then
                         '用紙方向
-                        node = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Direction")
+                        node = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Direction/text()")
                         If node IsNot Nothing Then
                             Panel.NextJobReset.Direction = node.Value
                         End If
                         'Send
-                        node = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Send")
+                        node = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Send/text()")
                         If node IsNot Nothing Then
                             Panel.NextJobReset.Send = node.Value
                         End If
                         'Staple
-                        node = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Staple")
+                        node = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Staple/text()")
                         If node IsNot Nothing Then
                             Panel.NextJobReset.Staple = node.Value
                         End If
@@ -737,27 +737,27 @@ Namespace Utility
                     node = xmlDoc.SelectSingleNode("//Panel/ScanDisplay")
                     If node IsNot Nothing Then
                         'AddressTypeDisplay
-                        node = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay")
+                        node = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay/text()")
                         If node IsNot Nothing Then
                             Panel.ScanDisplay.AddressTypeDisplay = node.Value
                         End If
                         'Display
-                        node = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Display")
+                        node = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Display/text()")
                         If node IsNot Nothing Then
                             Panel.ScanDisplay.Display = node.Value
                         End If
                         'Page
-                        node = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Page")
+                        node = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Page/text()")
                         If node IsNot Nothing Then
                             Panel.ScanDisplay.Page = node.Value
                         End If
                         'SearchKey
-                        node = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/SearchKey")
+                        node = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/SearchKey/text()")
                         If node IsNot Nothing Then
                             Panel.ScanDisplay.SearchKey = node.Value
                         End If
                         'WellUse
-                        node = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/WellUse")
+                        node = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/WellUse/text()")
                         If node IsNot Nothing Then
                             Panel.ScanDisplay.WellUse = node.Value
                         End If
@@ -766,17 +766,17 @@ Namespace Utility
                     node = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset")
                     If node IsNot Nothing Then
                         'DefaultInfo
-                        node = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo")
+                        node = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo/text()")
                         If node IsNot Nothing Then
                             Panel.SystemAutoReset.DefaultInfo = node.Value
                         End If
                         'Enable
-                        node = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Enable")
+                        node = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Enable/text()")
                         If node IsNot Nothing Then
                             Panel.SystemAutoReset.Enable = node.Value
                         End If
                         'Time
-                        node = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Time")
+                        node = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Time/text()")
                         If node IsNot Nothing Then
                             Panel.SystemAutoReset.Time = node.Value
                         End If

@@ -289,14 +289,14 @@ Namespace Utility
 
                     NewGroupAffiliationApp = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CGroupAffiliationApp
 
-                    ' Each field here is optional. When the i-th element of that name is absent,
-                    ' the property keeps its default instead of failing the whole parse.
-                    xnl_Child = DeviceNode.SelectNodes("//GroupAffiliationApp/AppId", ns).Item(i)
-                    If xnl_Child IsNot Nothing Then NewGroupAffiliationApp.AppId = DeviceNode.SelectNodes("//GroupAffiliationApp/AppId/text()", ns).Item(i).Value
-                    xnl_Child = DeviceNode.SelectNodes("//GroupAffiliationApp/AppName", ns).Item(i)
-                    If xnl_Child IsNot Nothing Then NewGroupAffiliationApp.AppName = DeviceNode.SelectNodes("//GroupAffiliationApp/AppName/text()", ns).Item(i).Value
-                    xnl_Child = DeviceNode.SelectNodes("//GroupAffiliationApp/AppGroupIndex", ns).Item(i)
-                    If xnl_Child IsNot Nothing Then NewGroupAffiliationApp.AppGroupIndex = DeviceNode.SelectNodes("//GroupAffiliationApp/AppGroupIndex/text()", ns).Item(i).Value
+                    ' Each field here is optional. When this entry has no text for it, the property
+                    ' keeps its default instead of failing the whole parse.
+                    xnl_Child = DeviceNode.SelectSingleNode("AppId/text()", ns)
+                    If xnl_Child IsNot Nothing Then NewGroupAffiliationApp.AppId = DeviceNode.SelectSingleNode("AppId/text()", ns).Value
+                    xnl_Child = DeviceNode.SelectSingleNode("AppName/text()", ns)
+                    If xnl_Child IsNot Nothing Then NewGroupAffiliationApp.AppName = DeviceNode.SelectSingleNode("AppName/text()", ns).Value
+                    xnl_Child = DeviceNode.SelectSingleNode("AppGroupIndex/text()", ns)
+                    If xnl_Child IsNot Nothing Then NewGroupAffiliationApp.AppGroupIndex = DeviceNode.SelectSingleNode("AppGroupIndex/text()", ns).Value
 
                     GroupAffiliationAppList.Add(NewGroupAffiliationApp)
 
@@ -515,57 +515,57 @@ Namespace Utility
 
                 ' All date and time fields are optional. A missing element leaves the matching
                 ' property unchanged, and only a missing DateTime element returns False.
-                DeviceNode = xmlDocument.SelectSingleNode("//DateTime/Time/Year")
+                DeviceNode = xmlDocument.SelectSingleNode("//DateTime/Time/Year/text()")
                 If DeviceNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Year = DeviceNode.Value
                 End If
 
-                DeviceNode = xmlDocument.SelectSingleNode("//DateTime/Time/Month")
+                DeviceNode = xmlDocument.SelectSingleNode("//DateTime/Time/Month/text()")
                 If DeviceNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Month = DeviceNode.Value
                 End If
 
-                DeviceNode = xmlDocument.SelectSingleNode("//DateTime/Time/Day")
+                DeviceNode = xmlDocument.SelectSingleNode("//DateTime/Time/Day/text()")
                 If DeviceNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Day = DeviceNode.Value
                 End If
 
-                DeviceNode = xmlDocument.SelectSingleNode("//DateTime/Time/Hour")
+                DeviceNode = xmlDocument.SelectSingleNode("//DateTime/Time/Hour/text()")
                 If DeviceNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Hour = DeviceNode.Value
                 End If
 
-                DeviceNode = xmlDocument.SelectSingleNode("//DateTime/Time/Minute")
+                DeviceNode = xmlDocument.SelectSingleNode("//DateTime/Time/Minute/text()")
                 If DeviceNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Minute = DeviceNode.Value
                 End If
 
-                DeviceNode = xmlDocument.SelectSingleNode("//DateTime/Time/TimeZone2/Enable")
+                DeviceNode = xmlDocument.SelectSingleNode("//DateTime/Time/TimeZone2/Enable/text()")
                 If DeviceNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Enable = DeviceNode.Value
                 End If
 
-                DeviceNode = xmlDocument.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection")
+                DeviceNode = xmlDocument.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection/text()")
                 If DeviceNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.GmtDirection = DeviceNode.Value
                 End If
 
-                DeviceNode = xmlDocument.SelectSingleNode("//DateTime/Time/TimeZone2/Hour")
+                DeviceNode = xmlDocument.SelectSingleNode("//DateTime/Time/TimeZone2/Hour/text()")
                 If DeviceNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Hour = DeviceNode.Value
                 End If
 
-                DeviceNode = xmlDocument.SelectSingleNode("//DateTime/Time/TimeZone2/Minute")
+                DeviceNode = xmlDocument.SelectSingleNode("//DateTime/Time/TimeZone2/Minute/text()")
                 If DeviceNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Minute = DeviceNode.Value
                 End If
 
-                DeviceNode = xmlDocument.SelectSingleNode("//DateTime/SummerTime/Enable")
+                DeviceNode = xmlDocument.SelectSingleNode("//DateTime/SummerTime/Enable/text()")
                 If DeviceNode IsNot Nothing Then
                     SystemPermanentSetting.SummerTime.Enable = DeviceNode.Value
                 End If
 
-                DeviceNode = xmlDocument.SelectSingleNode("//DateTime/SummerTime/Value")
+                DeviceNode = xmlDocument.SelectSingleNode("//DateTime/SummerTime/Value/text()")
                 If DeviceNode IsNot Nothing Then
                     SystemPermanentSetting.SummerTime.Value = DeviceNode.Value
                 End If
@@ -652,8 +652,8 @@ Namespace Utility
                     NewProtectCopyProgram = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CProtectCopyProgram
 
                     ' 機器の情報をやり取りするデータクラスに格納
-                    NewProtectCopyProgram.KeyNo = xnl_ProgramNode.SelectSingleNode("//ProtectCopyProgram/KeyNo/text()", ns).Value
-                    NewProtectCopyProgram.Lock = xnl_ProgramNode.SelectSingleNode("//ProtectCopyProgram/Lock/text()", ns).Value
+                    NewProtectCopyProgram.KeyNo = xnl_ProgramNode.SelectSingleNode("KeyNo/text()", ns).Value
+                    NewProtectCopyProgram.Lock = xnl_ProgramNode.SelectSingleNode("Lock/text()", ns).Value
 
                     OperationLevel.ProtectCopyProgramList.Add(NewProtectCopyProgram)
 

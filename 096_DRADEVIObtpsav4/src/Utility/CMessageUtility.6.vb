@@ -524,7 +524,7 @@ Namespace Utility
                 Dim obj As XmlNode
                 Dim objlist As XmlNodeList
 
-                objlist = _xmlDoc.SelectNodes("//OutputTrayStatusList/FeedTrayStatus")
+                objlist = _xmlDoc.SelectNodes("//FeedTrayStatusList/FeedTrayStatus")
                 ' The caller's reference is replaced with a fresh list before reading. On failure
                 ' it holds only the trays read so far, and with no matching entries it is an empty
                 ' list.
@@ -597,7 +597,7 @@ Namespace Utility
                 Dim obj As XmlNode
                 Dim objlist As XmlNodeList
 
-                objlist = _xmlDoc.SelectNodes("//Toner/TonerStatusList/OutputTrayStatus")
+                objlist = _xmlDoc.SelectNodes("//OutputTrayStatusList/OutputTrayStatus")
                 ' The caller's reference is replaced before reading. On failure it holds only the
                 ' entries read so far, and with no matches it is an empty list.
                 OutputTrayStatusList = Nothing

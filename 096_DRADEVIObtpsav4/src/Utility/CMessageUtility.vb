@@ -384,9 +384,6 @@ Partial Public Class CMessageUtility
                 SendJobInf.ScanConfiguration.IsThick = False
                 SendJobInf.ScanConfiguration.IsNegPosReverse = False
                 SendJobInf.ScanConfiguration.IsNoImageAreaErase = False
-                ' Returning here means SendConfiguration below is read only when the reply has no
-                ' ScanConfiguration element.
-                Return True
             Else
                 Return False
             End If
@@ -522,13 +519,13 @@ Partial Public Class CMessageUtility
                     userNumber = CInt(htuserList(authno))
                     With userLst(userNumber).AuthCounter
                         'Get TotalCounterList
-                        xmlNode = doc.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterList")
+                        xmlNode = node.SelectSingleNode("TotalCounterList")
                         If xmlNode IsNot Nothing Then
                             ' The user's existing list is replaced, not merged, so counters from
                             ' an earlier call are dropped.
                             .TotalCounterList = Nothing
                             .TotalCounterList = New DataObjectV521.Device.UserAuth.Parameter.CTypeCounterCollection
-                            xmlNode1 = doc.SelectNodes("//AuthCounterList/AuthCounter/TotalCounterList").Item(num)
+                            xmlNode1 = xmlNode
                             Dim totalcounter As DataObjectV521.Device.UserAuth.Parameter.CTypeCounter
                             Dim j As Integer = 0
                             For Each node1 As XmlNode In xmlNode1
@@ -547,11 +544,11 @@ Partial Public Class CMessageUtility
                         End If
 
                         'Get CopyCounterList
-                        xmlNode = doc.SelectSingleNode("//AuthCounterList/AuthCounter/CopyCounterList")
+                        xmlNode = node.SelectSingleNode("CopyCounterList")
                         If xmlNode IsNot Nothing Then
                             .CopyCounterList = Nothing
                             .CopyCounterList = New DataObjectV521.Device.UserAuth.Parameter.CTypeCounterCollection
-                            xmlNode2 = doc.SelectNodes("//AuthCounterList/AuthCounter/CopyCounterList").Item(num)
+                            xmlNode2 = xmlNode
                             Dim copycounter As DataObjectV521.Device.UserAuth.Parameter.CTypeCounter
                             Dim j As Integer = 0
                             For Each node2 As XmlNode In xmlNode2
@@ -569,11 +566,11 @@ Partial Public Class CMessageUtility
                         End If
 
                         'Get PrintCounterList
-                        xmlNode = doc.SelectSingleNode("//AuthCounterList/AuthCounter/PrintCounterList")
+                        xmlNode = node.SelectSingleNode("PrintCounterList")
                         If xmlNode IsNot Nothing Then
                             .PrintCounterList = Nothing
                             .PrintCounterList = New DataObjectV521.Device.UserAuth.Parameter.CTypeCounterCollection
-                            xmlNode3 = doc.SelectNodes("//AuthCounterList/AuthCounter/PrintCounterList").Item(num)
+                            xmlNode3 = xmlNode
                             Dim printcounter As DataObjectV521.Device.UserAuth.Parameter.CTypeCounter
                             Dim j As Integer = 0
                             For Each node3 As XmlNode In xmlNode3
@@ -590,11 +587,11 @@ Partial Public Class CMessageUtility
                         End If
 
                         'Get ScanFaxCounterList
-                        xmlNode = doc.SelectSingleNode("//AuthCounterList/AuthCounter/ScanFaxCounterList")
+                        xmlNode = node.SelectSingleNode("ScanFaxCounterList")
                         If xmlNode IsNot Nothing Then
                             .ScanFaxCounterList = Nothing
                             .ScanFaxCounterList = New DataObjectV521.Device.UserAuth.Parameter.CTypeCounterCollection
-                            xmlNode4 = doc.SelectNodes("//AuthCounterList/AuthCounter/ScanFaxCounterList").Item(num)
+                            xmlNode4 = xmlNode
                             Dim scanfaxcounter As DataObjectV521.Device.UserAuth.Parameter.CTypeCounter
                             Dim j As Integer = 0
                             For Each node4 As XmlNode In xmlNode4
