@@ -615,9 +615,8 @@ Namespace Utility
 
 
             Try
-                ' Only the presence of WebDavSetting is checked. Enable, CertificationCharSet,
-                ' TimeOut and the Proxy fields are searched across the whole message, each taking
-                ' the first match in document order.
+                ' Enable, CertificationCharSet, TimeOut and the Proxy fields are read under
+                ' WebDavSetting only.
                 Node = xmlDoc.SelectSingleNode("//WebDavSetting")
                 If Node Is Nothing Then
                     Return False
@@ -625,34 +624,34 @@ Namespace Utility
 
                 ' Enable must have text. Otherwise the exception returns False before any WebDav
                 ' field is written.
-                DeviceNetworkSetting.WebDav.Enable = xmlDoc.SelectSingleNode("//Enable/text()").Value
-                DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(xmlDoc.SelectSingleNode("//CertificationCharSet/text()"))
-                DeviceNetworkSetting.WebDav.TimeOut = isNullStr(xmlDoc.SelectSingleNode("//TimeOut/text()"))
+                DeviceNetworkSetting.WebDav.Enable = Node.SelectSingleNode(".//Enable/text()").Value
+                DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(Node.SelectSingleNode(".//CertificationCharSet/text()"))
+                DeviceNetworkSetting.WebDav.TimeOut = isNullStr(Node.SelectSingleNode(".//TimeOut/text()"))
 
 
                 'for ver3.2.2
                 'for bug977
 
-                If xmlDoc.SelectSingleNode("//Proxy/Password/text()") IsNot Nothing Then
+                If Node.SelectSingleNode(".//Proxy/Password/text()") IsNot Nothing Then
                     ' Each Proxy field is overwritten only when its text exists, so an absent or
                     ' empty element keeps the stored value.
-                    DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(xmlDoc.SelectSingleNode("//Proxy/Password/text()"))
+                    DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(Node.SelectSingleNode(".//Proxy/Password/text()"))
 
                 End If
-                If xmlDoc.SelectSingleNode("//Proxy/PasswordEnable/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(xmlDoc.SelectSingleNode("//Proxy/PasswordEnable/text()"))
+                If Node.SelectSingleNode(".//Proxy/PasswordEnable/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(Node.SelectSingleNode(".//Proxy/PasswordEnable/text()"))
 
                 End If
-                If xmlDoc.SelectSingleNode("//Proxy/PortNo/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(xmlDoc.SelectSingleNode("//Proxy/PortNo/text()"))
+                If Node.SelectSingleNode(".//Proxy/PortNo/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(Node.SelectSingleNode(".//Proxy/PortNo/text()"))
 
                 End If
-                If xmlDoc.SelectSingleNode("//Proxy/ServerAddress/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(xmlDoc.SelectSingleNode("//Proxy/ServerAddress/text()"))
+                If Node.SelectSingleNode(".//Proxy/ServerAddress/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(Node.SelectSingleNode(".//Proxy/ServerAddress/text()"))
 
                 End If
-                If xmlDoc.SelectSingleNode("//Proxy/UserName/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(xmlDoc.SelectSingleNode("//Proxy/UserName/text()"))
+                If Node.SelectSingleNode(".//Proxy/UserName/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(Node.SelectSingleNode(".//Proxy/UserName/text()"))
 
                 End If
 

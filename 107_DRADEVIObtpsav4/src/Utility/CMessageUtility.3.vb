@@ -535,10 +535,10 @@ Namespace Utility
                             ' Nothing once i is past the end of the list.
                             dnsServer.Index = isNullStr(xnSv.SelectNodes("//Server/Index/text()", nsmgr).Item(i))
                             dnsServer.IpAddress = isNullStr(xnSv.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(i))
-                            ' Priority is optional. It is set only when the i-th Priority text
-                            ' exists; otherwise the server keeps what its constructor set.
-                            If xnSv.SelectNodes("//Server/Priority/text()", nsmgr).Item(i) IsNot Nothing Then
-                                dnsServer.Priority = isNullStr(xnSv.SelectNodes("//Server/Priority/text()", nsmgr).Item(i))
+                            ' Priority is optional. It is set only when this Server has Priority text;
+                            ' otherwise the server keeps what its constructor set.
+                            If xnSv.SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing Then
+                                dnsServer.Priority = isNullStr(xnSv.SelectSingleNode("Priority/text()", nsmgr))
                             End If
                             .DNSServerList.Add(dnsServer.Copy)
                             i += 1
@@ -727,8 +727,8 @@ Namespace Utility
                             ' list comes earlier in the document.
                             WinsServer.Index = isNullStr(xnSv.SelectNodes("//Server/Index/text()", nsmgr).Item(i))
                             WinsServer.IpAddress = isNullStr(xnSv.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(i))
-                            If xnSv.SelectNodes("//Server/Priority/text()", nsmgr).Item(i) IsNot Nothing Then
-                                WinsServer.Priority = isNullStr(xnSv.SelectNodes("//Server/Priority/text()", nsmgr).Item(i))
+                            If xnSv.SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing Then
+                                WinsServer.Priority = isNullStr(xnSv.SelectSingleNode("Priority/text()", nsmgr))
                             End If
                             .WinsServerList.Add(WinsServer.Copy)
                             i += 1

@@ -311,31 +311,31 @@ Partial Public Class CMessageUtility
                 ' optional groups. Each child is tested on its own, so any subset of them may
                 ' appear in the reply.
                 If myXmlNode IsNot Nothing Then
-                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/FaxDisplay/AddressType")
+                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/FaxDisplay/AddressType/text()")
                     If myXmlNode IsNot Nothing Then
                         Panel.FaxDisplay.AddressType = myXmlNode.Value
                     End If
-                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay")
+                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay/text()")
                     If myXmlNode IsNot Nothing Then
                         Panel.FaxDisplay.AutoChangeReceiveDisplay = myXmlNode.Value
                     End If
-                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay")
+                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay/text()")
                     If myXmlNode IsNot Nothing Then
                         Panel.FaxDisplay.AutoChangeSendDisplay = myXmlNode.Value
                     End If
-                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/FaxDisplay/Display")
+                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/FaxDisplay/Display/text()")
                     If myXmlNode IsNot Nothing Then
                         Panel.FaxDisplay.Display = myXmlNode.Value
                     End If
-                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/FaxDisplay/Page")
+                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/FaxDisplay/Page/text()")
                     If myXmlNode IsNot Nothing Then
                         Panel.FaxDisplay.Page = myXmlNode.Value
                     End If
-                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/FaxDisplay/SearchKey")
+                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/FaxDisplay/SearchKey/text()")
                     If myXmlNode IsNot Nothing Then
                         Panel.FaxDisplay.SearchKey = myXmlNode.Value
                     End If
-                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/FaxDisplay/WellUse")
+                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/FaxDisplay/WellUse/text()")
                     If myXmlNode IsNot Nothing Then
                         Panel.FaxDisplay.WellUse = myXmlNode.Value
                     End If
@@ -344,15 +344,15 @@ Partial Public Class CMessageUtility
                 ' InitialMode
                 myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/InitialMode")
                 If myXmlNode IsNot Nothing Then
-                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/InitialMode/Copy")
+                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/InitialMode/Copy/text()")
                     If myXmlNode IsNot Nothing Then
                         Panel.InitialMode.CopyInfo = myXmlNode.Value
                     End If
-                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/InitialMode/Fax")
+                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/InitialMode/Fax/text()")
                     If myXmlNode IsNot Nothing Then
                         Panel.InitialMode.Fax = myXmlNode.Value
                     End If
-                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/InitialMode/Scan")
+                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/InitialMode/Scan/text()")
                     If myXmlNode IsNot Nothing Then
                         Panel.InitialMode.Scan = myXmlNode.Value
                     End If
@@ -361,15 +361,15 @@ Partial Public Class CMessageUtility
                 ' NextJobReset
                 myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/NextJobReset")
                 If myXmlNode IsNot Nothing Then
-                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/NextJobReset/Direction")
+                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/NextJobReset/Direction/text()")
                     If myXmlNode IsNot Nothing Then
                         Panel.NextJobReset.Direction = myXmlNode.Value
                     End If
-                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/NextJobReset/Send")
+                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/NextJobReset/Send/text()")
                     If myXmlNode IsNot Nothing Then
                         Panel.NextJobReset.Send = myXmlNode.Value
                     End If
-                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/NextJobReset/Staple")
+                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/NextJobReset/Staple/text()")
                     If myXmlNode IsNot Nothing Then
                         Panel.NextJobReset.Staple = myXmlNode.Value
                     End If
@@ -378,23 +378,23 @@ Partial Public Class CMessageUtility
                 ' ScanDisplay
                 myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/ScanDisplay")
                 If myXmlNode IsNot Nothing Then
-                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay")
+                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay/text()")
                     If myXmlNode IsNot Nothing Then
                         Panel.ScanDisplay.AddressTypeDisplay = myXmlNode.Value
                     End If
-                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/ScanDisplay/Display")
+                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/ScanDisplay/Display/text()")
                     If myXmlNode IsNot Nothing Then
                         Panel.ScanDisplay.Display = myXmlNode.Value
                     End If
-                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/ScanDisplay/Page")
+                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/ScanDisplay/Page/text()")
                     If myXmlNode IsNot Nothing Then
                         Panel.ScanDisplay.Page = myXmlNode.Value
                     End If
-                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/ScanDisplay/SearchKey")
+                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/ScanDisplay/SearchKey/text()")
                     If myXmlNode IsNot Nothing Then
                         Panel.ScanDisplay.SearchKey = myXmlNode.Value
                     End If
-                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/ScanDisplay/WellUse")
+                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/ScanDisplay/WellUse/text()")
                     If myXmlNode IsNot Nothing Then
                         Panel.ScanDisplay.WellUse = myXmlNode.Value
                     End If
@@ -404,15 +404,15 @@ Partial Public Class CMessageUtility
                 ' SystemAuto
                 myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/SystemAutoReset")
                 If myXmlNode IsNot Nothing Then
-                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo")
+                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo/text()")
                     If myXmlNode IsNot Nothing Then
                         Panel.SystemAutoReset.DefaultInfo = myXmlNode.Value
                     End If
-                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Enable")
+                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Enable/text()")
                     If myXmlNode IsNot Nothing Then
                         Panel.SystemAutoReset.Enable = myXmlNode.Value
                     End If
-                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Time")
+                    myXmlNode = currentXmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Time/text()")
                     If myXmlNode IsNot Nothing Then
                         Panel.SystemAutoReset.Time = myXmlNode.Value
                     End If
@@ -525,57 +525,57 @@ Partial Public Class CMessageUtility
                 Return False
             Else
 
-                myXmlNode = currentXmlDoc.SelectSingleNode("//DateTime/Time/Year")
+                myXmlNode = currentXmlDoc.SelectSingleNode("//DateTime/Time/Year/text()")
                 If myXmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Year = myXmlNode.Value
                 End If
 
-                myXmlNode = currentXmlDoc.SelectSingleNode("//DateTime/Time/Month")
+                myXmlNode = currentXmlDoc.SelectSingleNode("//DateTime/Time/Month/text()")
                 If myXmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Month = myXmlNode.Value
                 End If
 
-                myXmlNode = currentXmlDoc.SelectSingleNode("//DateTime/Time/Day")
+                myXmlNode = currentXmlDoc.SelectSingleNode("//DateTime/Time/Day/text()")
                 If myXmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Day = myXmlNode.Value
                 End If
 
-                myXmlNode = currentXmlDoc.SelectSingleNode("//DateTime/Time/Hour")
+                myXmlNode = currentXmlDoc.SelectSingleNode("//DateTime/Time/Hour/text()")
                 If myXmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Hour = myXmlNode.Value
                 End If
 
-                myXmlNode = currentXmlDoc.SelectSingleNode("//DateTime/Time/Minute")
+                myXmlNode = currentXmlDoc.SelectSingleNode("//DateTime/Time/Minute/text()")
                 If myXmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Minute = myXmlNode.Value
                 End If
 
-                myXmlNode = currentXmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Enable")
+                myXmlNode = currentXmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Enable/text()")
                 If myXmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Enable = myXmlNode.Value
                 End If
 
-                myXmlNode = currentXmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection")
+                myXmlNode = currentXmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection/text()")
                 If myXmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.GmtDirection = myXmlNode.Value
                 End If
 
-                myXmlNode = currentXmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Hour")
+                myXmlNode = currentXmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Hour/text()")
                 If myXmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Hour = myXmlNode.Value
                 End If
 
-                myXmlNode = currentXmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Minute")
+                myXmlNode = currentXmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Minute/text()")
                 If myXmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Minute = myXmlNode.Value
                 End If
 
-                myXmlNode = currentXmlDoc.SelectSingleNode("//DateTime/SummerTime/Enable")
+                myXmlNode = currentXmlDoc.SelectSingleNode("//DateTime/SummerTime/Enable/text()")
                 If myXmlNode IsNot Nothing Then
                     SystemPermanentSetting.SummerTime.Enable = myXmlNode.Value
                 End If
 
-                myXmlNode = currentXmlDoc.SelectSingleNode("//DateTime/SummerTime/Value")
+                myXmlNode = currentXmlDoc.SelectSingleNode("//DateTime/SummerTime/Value/text()")
                 If myXmlNode IsNot Nothing Then
                     SystemPermanentSetting.SummerTime.Value = myXmlNode.Value
                 End If
@@ -645,8 +645,8 @@ Partial Public Class CMessageUtility
                 OperationLevel.ProtectCopyProgramList = New Parameter.CProtectCopyProgramCollection
                 For Each currentNode As XmlNode In ProtectCopyProgramList
                     ProtectCopyProgram = New Parameter.CProtectCopyProgram
-                    ProtectCopyProgram.KeyNo = (currentNode.SelectSingleNode("//ProtectCopyProgram/KeyNo/text()", nsm).Value)
-                    ProtectCopyProgram.Lock = (currentNode.SelectSingleNode("//ProtectCopyProgram/Lock/text()", nsm).Value)
+                    ProtectCopyProgram.KeyNo = (currentNode.SelectSingleNode("KeyNo/text()", nsm).Value)
+                    ProtectCopyProgram.Lock = (currentNode.SelectSingleNode("Lock/text()", nsm).Value)
                     OperationLevel.ProtectCopyProgramList.Add(ProtectCopyProgram)
                 Next
 

@@ -327,7 +327,7 @@ Namespace Utility
             Try
                 'FeedTray設定
                 Dim index As Integer = 0
-                nodeCollection = xmlDoc.SelectNodes("//OutputTrayStatusList/FeedTrayStatus")
+                nodeCollection = xmlDoc.SelectNodes("//FeedTrayStatusList/FeedTrayStatus")
 
                 ' ノード分ループしてコレクションへ追加
                 Dim xNode As XmlNode
@@ -393,7 +393,7 @@ Namespace Utility
             Try
                 'OutputTray設定
                 Dim index As Integer = 0
-                nodeCollection = xmlDoc.SelectNodes("//Toner/TonerStatusList/OutputTrayStatus")
+                nodeCollection = xmlDoc.SelectNodes("//OutputTrayStatusList/OutputTrayStatus")
 
                 ' ノード分ループしてコレクションへ追加
                 Dim xNode As XmlNode

@@ -426,10 +426,6 @@ Partial Public Class CMessageUtility
                 SendJobInf.ScanConfiguration.IsThick = False
                 SendJobInf.ScanConfiguration.IsNegPosReverse = False
                 SendJobInf.ScanConfiguration.IsNoImageAreaErase = False
-                ' Because this branch returns True, a SendConfiguration element is only read when
-                ' the message has no ScanConfiguration element.
-                Return True
-
             Else
                 Return False
             End If
