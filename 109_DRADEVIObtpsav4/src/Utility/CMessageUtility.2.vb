@@ -83,10 +83,8 @@ Namespace Utility
                         Dim trackCounter As DataObjectV54.Device.UserAuth.Parameter.CTrackCounter
                         trackCounter = trackLst.Item(index).TrackCounter
 
-                        ' This presence test looks across the whole reply, not only the current
-                        ' track. A list sent by any one track makes this branch run for every
-                        ' matched track.
-                        xmlListTmp = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterList")
+                        ' This presence test looks at the current track only.
+                        xmlListTmp = xmlTrack.SelectSingleNode("TotalCounterList")
                         If (xmlListTmp IsNot Nothing) Then
                             ' Replacing the collection drops every counter from earlier reads.
                             ' When no track in the reply carries this list, the existing list
@@ -94,11 +92,9 @@ Namespace Utility
                             trackCounter.TotalCounterList = Nothing
                             trackCounter.TotalCounterList = New DataObjectV54.Device.UserAuth.Parameter.CTypeCounterCollection
 
-                            ' The list at position counter2 belongs to this track only if every
-                            ' TrackCounter carries its own TotalCounterList. With fewer lists than
-                            ' tracks, For Each over Nothing throws and the whole call returns 0.
-                            ' The Copy, Print and ScanFax lists below follow the same rule.
-                            xmlListTmp2 = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/TotalCounterList").Item(counter2)
+                            ' The list is this track's own. The Copy, Print and ScanFax lists below follow the
+                            ' same rule.
+                            xmlListTmp2 = xmlListTmp
 
                             cntTotal = 0
                             For Each xmlItemTmp2 In xmlListTmp2
@@ -118,12 +114,12 @@ Namespace Utility
                             Next
                         End If
 
-                        xmlListTmp = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/CopyCounterList")
+                        xmlListTmp = xmlTrack.SelectSingleNode("CopyCounterList")
                         If (xmlListTmp IsNot Nothing) Then
                             trackCounter.CopyCounterList = Nothing
                             trackCounter.CopyCounterList = New DataObjectV54.Device.UserAuth.Parameter.CTypeCounterCollection
 
-                            xmlListTmp2 = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/CopyCounterList").Item(counter2)
+                            xmlListTmp2 = xmlListTmp
 
                             cntCopy = 0
                             For Each xmlItemTmp3 In xmlListTmp2
@@ -141,12 +137,12 @@ Namespace Utility
                             Next
                         End If
 
-                        xmlListTmp = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/PrintCounterList")
+                        xmlListTmp = xmlTrack.SelectSingleNode("PrintCounterList")
                         If (xmlListTmp IsNot Nothing) Then
                             trackCounter.PrintCounterList = Nothing
                             trackCounter.PrintCounterList = New DataObjectV54.Device.UserAuth.Parameter.CTypeCounterCollection
 
-                            xmlListTmp2 = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/PrintCounterList").Item(counter2)
+                            xmlListTmp2 = xmlListTmp
 
                             cntPrint = 0
                             For Each xmlItemTmp4 In xmlListTmp2
@@ -164,12 +160,12 @@ Namespace Utility
                             Next
                         End If
 
-                        xmlListTmp = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/ScanFaxCounterList")
+                        xmlListTmp = xmlTrack.SelectSingleNode("ScanFaxCounterList")
                         If (xmlListTmp IsNot Nothing) Then
                             trackCounter.ScanFaxCounterList = Nothing
                             trackCounter.ScanFaxCounterList = New DataObjectV54.Device.UserAuth.Parameter.CTypeCounterCollection
 
-                            xmlListTmp2 = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/ScanFaxCounterList").Item(counter2)
+                            xmlListTmp2 = xmlListTmp
 
                             cntScanFax = 0
                             For Each xmlItemTmp5 In xmlListTmp2
@@ -529,50 +525,48 @@ Namespace Utility
                 If xmlListTmp Is Nothing Then
                     Return False
                 Else
-                    ' "//Enable" matches the first Enable anywhere in the reply, not only inside
-                    ' WebDavSetting, so no other Enable may come ahead of it. The other descendant
-                    ' paths below are read the same way. An empty Enable element throws and
-                    ' returns False.
-                    DeviceNetworkSetting.WebDav.Enable = xmlDoc.SelectSingleNode("//Enable/text()").Value
+                    ' Enable and the other paths below are read under WebDavSetting only. An empty
+                    ' Enable element throws and returns False.
+                    DeviceNetworkSetting.WebDav.Enable = xmlListTmp.SelectSingleNode(".//Enable/text()").Value
                     ' CertificationCharSet and TimeOut are always assigned, with Nothing handed to
                     ' isNullStr when absent. The fields below are assigned only when found.
-                    DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(xmlDoc.SelectSingleNode("//CertificationCharSet/text()"))
-                    DeviceNetworkSetting.WebDav.TimeOut = isNullStr(xmlDoc.SelectSingleNode("//TimeOut/text()"))
+                    DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(xmlListTmp.SelectSingleNode(".//CertificationCharSet/text()"))
+                    DeviceNetworkSetting.WebDav.TimeOut = isNullStr(xmlListTmp.SelectSingleNode(".//TimeOut/text()"))
                     ' Password and PasswordEnable are tested on their text node, so an empty
                     ' element keeps the old value. The fields after them are tested on the
                     ' element, so an empty one still passes Nothing to isNullStr.
-                    If Not xmlDoc.SelectSingleNode("//Proxy/Password/text()") Is Nothing Then
-                        DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(xmlDoc.SelectSingleNode("//Proxy/Password/text()"))
+                    If Not xmlListTmp.SelectSingleNode(".//Proxy/Password/text()") Is Nothing Then
+                        DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(xmlListTmp.SelectSingleNode(".//Proxy/Password/text()"))
                     End If
-                    If Not xmlDoc.SelectSingleNode("//Proxy/PasswordEnable/text()") Is Nothing Then
-                        DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(xmlDoc.SelectSingleNode("//Proxy/PasswordEnable/text()"))
+                    If Not xmlListTmp.SelectSingleNode(".//Proxy/PasswordEnable/text()") Is Nothing Then
+                        DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(xmlListTmp.SelectSingleNode(".//Proxy/PasswordEnable/text()"))
                     End If
-                    If Not xmlDoc.SelectSingleNode("//Proxy/PortNo") Is Nothing Then
-                        DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(xmlDoc.SelectSingleNode("//Proxy/PortNo/text()"))
+                    If Not xmlListTmp.SelectSingleNode(".//Proxy/PortNo") Is Nothing Then
+                        DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(xmlListTmp.SelectSingleNode(".//Proxy/PortNo/text()"))
                     End If
-                    If Not xmlDoc.SelectSingleNode("//Proxy/ServerAddress") Is Nothing Then
-                        DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(xmlDoc.SelectSingleNode("//Proxy/ServerAddress/text()"))
+                    If Not xmlListTmp.SelectSingleNode(".//Proxy/ServerAddress") Is Nothing Then
+                        DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(xmlListTmp.SelectSingleNode(".//Proxy/ServerAddress/text()"))
                     End If
-                    If Not xmlDoc.SelectSingleNode("//Proxy/UserName") Is Nothing Then
-                        DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(xmlDoc.SelectSingleNode("//Proxy/UserName/text()"))
+                    If Not xmlListTmp.SelectSingleNode(".//Proxy/UserName") Is Nothing Then
+                        DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(xmlListTmp.SelectSingleNode(".//Proxy/UserName/text()"))
                     End If
-                    If Not xmlDoc.SelectSingleNode("//ChunkSend") Is Nothing Then
-                        DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(xmlDoc.SelectSingleNode("//ChunkSend/text()"))
+                    If Not xmlListTmp.SelectSingleNode(".//ChunkSend") Is Nothing Then
+                        DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(xmlListTmp.SelectSingleNode(".//ChunkSend/text()"))
                     End If
-                    If Not xmlDoc.SelectSingleNode("//VerificationStrength/ExpirationDate") Is Nothing Then
-                        DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/ExpirationDate/text()"))
+                    If Not xmlListTmp.SelectSingleNode(".//VerificationStrength/ExpirationDate") Is Nothing Then
+                        DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = isNullStr(xmlListTmp.SelectSingleNode(".//VerificationStrength/ExpirationDate/text()"))
                     End If
-                    If Not xmlDoc.SelectSingleNode("//VerificationStrength/CN") Is Nothing Then
-                        DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/CN/text()"))
+                    If Not xmlListTmp.SelectSingleNode(".//VerificationStrength/CN") Is Nothing Then
+                        DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(xmlListTmp.SelectSingleNode(".//VerificationStrength/CN/text()"))
                     End If
-                    If Not xmlDoc.SelectSingleNode("//VerificationStrength/KeyDirections") Is Nothing Then
-                        DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/KeyDirections/text()"))
+                    If Not xmlListTmp.SelectSingleNode(".//VerificationStrength/KeyDirections") Is Nothing Then
+                        DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = isNullStr(xmlListTmp.SelectSingleNode(".//VerificationStrength/KeyDirections/text()"))
                     End If
-                    If Not xmlDoc.SelectSingleNode("//VerificationStrength/Chain") Is Nothing Then
-                        DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/Chain/text()"))
+                    If Not xmlListTmp.SelectSingleNode(".//VerificationStrength/Chain") Is Nothing Then
+                        DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(xmlListTmp.SelectSingleNode(".//VerificationStrength/Chain/text()"))
                     End If
-                    If Not xmlDoc.SelectSingleNode("//VerificationStrength/LapseConfirmation") Is Nothing Then
-                        DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/LapseConfirmation/text()"))
+                    If Not xmlListTmp.SelectSingleNode(".//VerificationStrength/LapseConfirmation") Is Nothing Then
+                        DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = isNullStr(xmlListTmp.SelectSingleNode(".//VerificationStrength/LapseConfirmation/text()"))
                     End If
                 End If
 

@@ -351,12 +351,13 @@ Partial Public Class CMessageUtility
                         element.IpAddress = isNullStr(node.SelectNodes("//Server/IpAddress/text()", namespaceManager).Item(Cnt))
                         ' Priority is set only when the text exists; otherwise the CDnsServer
                         ' default is kept.
-                        If node.SelectNodes("//Server/Priority/text()", namespaceManager).Item(Cnt) IsNot Nothing Then
-                            element.Priority = isNullStr(node.SelectNodes("//Server/Priority/text()", namespaceManager).Item(Cnt))
+                        If node.SelectSingleNode("Priority/text()", namespaceManager) IsNot Nothing Then
+                            element.Priority = isNullStr(node.SelectSingleNode("Priority/text()", namespaceManager))
                         End If
                         .DNSServerList.Add(element.Copy())
                         Cnt += 1
                     Next
+                    Dim dnsIpv4Count As Integer = Cnt
 
                     .DNSIpv6ServerList = Nothing
                     .DNSIpv6ServerList = New CDNSIpv6ServerList()
@@ -372,11 +373,10 @@ Partial Public Class CMessageUtility
                         Cnt += 1
                     Next
 
-                    ' The loop starts from whatever count the two loops above left behind, so it
-                    ' adds 8 minus that count blank entries, and none when Cnt is already 8 or
-                    ' more. For example, 3 Server nodes leave Cnt at 6, which adds 2 blank
-                    ' entries.
-                    For Cnt = Cnt To 7
+                    ' The loop starts from the number of IPv4 servers read above, so it adds 8 minus
+                    ' that count blank entries, and none when the count is already 8 or more. For
+                    ' example, 3 Server nodes add 5 blank entries.
+                    For Cnt = dnsIpv4Count To 7
                         'Dnsサーバーは固定８個とする。
                         element = New CDnsServer()
                         .DNSServerList.Add(element.Copy())

@@ -273,8 +273,8 @@ Namespace Utility
                             WinsServer.IpAddress = isNullStr(xmlNode2.SelectNodes("//Server/IpAddress/text()", xmlNsmng).Item(nodecnt))
                             ' Priority is optional. Without it, the new server keeps whatever
                             ' Priority a fresh CWinsServer starts with.
-                            If xmlNode2.SelectNodes("//Server/Priority/text()", xmlNsmng).Item(nodecnt) IsNot Nothing Then
-                                WinsServer.Priority = isNullStr(xmlNode2.SelectNodes("//Server/Priority/text()", xmlNsmng).Item(nodecnt))
+                            If xmlNode2.SelectSingleNode("Priority/text()", xmlNsmng) IsNot Nothing Then
+                                WinsServer.Priority = isNullStr(xmlNode2.SelectSingleNode("Priority/text()", xmlNsmng))
                             End If
                             .WinsServerList.Add(WinsServer.Copy())
                             nodecnt += 1
@@ -683,31 +683,31 @@ Namespace Utility
 
                 xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay")
                 If xmlNode IsNot Nothing Then
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AddressType")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AddressType/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.FaxDisplay.AddressType = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.FaxDisplay.AutoChangeReceiveDisplay = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.FaxDisplay.AutoChangeSendDisplay = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Display")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Display/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.FaxDisplay.Display = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Page")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Page/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.FaxDisplay.Page = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/SearchKey")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/SearchKey/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.FaxDisplay.SearchKey = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/WellUse")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/WellUse/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.FaxDisplay.WellUse = xmlNode.Value
                     End If
@@ -715,15 +715,15 @@ Namespace Utility
 
                 xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode")
                 If xmlNode IsNot Nothing Then
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Copy")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Copy/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.InitialMode.CopyInfo = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Fax")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Fax/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.InitialMode.Fax = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Scan")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Scan/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.InitialMode.Scan = xmlNode.Value
                     End If
@@ -731,15 +731,15 @@ Namespace Utility
 
                 xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset")
                 If xmlNode IsNot Nothing Then
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Direction")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Direction/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.NextJobReset.Direction = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Send")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Send/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.NextJobReset.Send = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Staple")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Staple/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.NextJobReset.Staple = xmlNode.Value
                     End If
@@ -747,23 +747,23 @@ Namespace Utility
 
                 xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay")
                 If xmlNode IsNot Nothing Then
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.ScanDisplay.AddressTypeDisplay = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Display")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Display/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.ScanDisplay.Display = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Page")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Page/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.ScanDisplay.Page = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/SearchKey")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/SearchKey/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.ScanDisplay.SearchKey = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/WellUse")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/WellUse/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.ScanDisplay.WellUse = xmlNode.Value
                     End If
@@ -771,15 +771,15 @@ Namespace Utility
 
                 xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset")
                 If xmlNode IsNot Nothing Then
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.SystemAutoReset.DefaultInfo = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Enable")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Enable/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.SystemAutoReset.Enable = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Time")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Time/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.SystemAutoReset.Time = xmlNode.Value
                     End If

@@ -217,24 +217,20 @@ Namespace Utility
                 GroupAffiliationAppList = New DataObjectV54.Device.AdminSetting.Permanent.CGroupAffiliationAppList()
                 For Each node In nodes
                     GroupAffiliationApp = New DataObjectV54.Device.AdminSetting.Permanent.Parameter.CGroupAffiliationApp()
-                    ' Here a missing child is tolerated and the field stays unset. Because matches
-                    ' are counted across the whole document, a missing AppId in one entry moves
-                    ' every later AppId one entry earlier. An AppId element that is present but
-                    ' empty passes this check, yet its text() list is one shorter, so the read
-                    ' below throws.
-                    nodelist = node.SelectNodes("//GroupAffiliationApp/AppId", namespaceManager).Item(i)
+                    ' Here a missing or empty child of this entry is tolerated and the field stays unset.
+                    nodelist = node.SelectSingleNode("AppId/text()", namespaceManager)
                     If Not nodelist Is Nothing Then
-                        GroupAffiliationApp.AppId = node.SelectNodes("//GroupAffiliationApp/AppId/text()", namespaceManager).Item(i).Value
+                        GroupAffiliationApp.AppId = node.SelectSingleNode("AppId/text()", namespaceManager).Value
                     End If
 
-                    nodelist = node.SelectNodes("//GroupAffiliationApp/AppName", namespaceManager).Item(i)
+                    nodelist = node.SelectSingleNode("AppName/text()", namespaceManager)
                     If Not nodelist Is Nothing Then
-                        GroupAffiliationApp.AppName = node.SelectNodes("//GroupAffiliationApp/AppName/text()", namespaceManager).Item(i).Value
+                        GroupAffiliationApp.AppName = node.SelectSingleNode("AppName/text()", namespaceManager).Value
                     End If
 
-                    nodelist = node.SelectNodes("//GroupAffiliationApp/AppGroupIndex", namespaceManager).Item(i)
+                    nodelist = node.SelectSingleNode("AppGroupIndex/text()", namespaceManager)
                     If Not nodelist Is Nothing Then
-                        GroupAffiliationApp.AppGroupIndex = node.SelectNodes("//GroupAffiliationApp/AppGroupIndex/text()", namespaceManager).Item(i).Value
+                        GroupAffiliationApp.AppGroupIndex = node.SelectSingleNode("AppGroupIndex/text()", namespaceManager).Value
                     End If
                     GroupAffiliationAppList.Add(GroupAffiliationApp)
                     i += 1

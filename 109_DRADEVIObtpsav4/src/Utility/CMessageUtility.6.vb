@@ -500,7 +500,7 @@ Namespace Utility
             Try
                 'Set FeedTray information
                 Dim i As Integer = 0
-                tmpNodeList = doc.SelectNodes("//OutputTrayStatusList/FeedTrayStatus")
+                tmpNodeList = doc.SelectNodes("//FeedTrayStatusList/FeedTrayStatus")
                 FeedTrayStatusList = Nothing
                 ' The caller's reference is replaced even when nothing matches, leaving an empty
                 ' list and a True result.
@@ -561,7 +561,7 @@ Namespace Utility
             Try
                 'Set OutputTray information
                 Dim i As Integer = 0
-                tmpNodeList = doc.SelectNodes("//Toner/TonerStatusList/OutputTrayStatus")
+                tmpNodeList = doc.SelectNodes("//OutputTrayStatusList/OutputTrayStatus")
                 OutputTrayStatusList = Nothing
                 ' The caller's reference is replaced before reading. No matches give an empty list
                 ' and True, and a failure part-way leaves the items read so far.

@@ -439,7 +439,6 @@ Namespace Utility
                     SendJobInf.ScanConfiguration.IsThick = False
                     SendJobInf.ScanConfiguration.IsNegPosReverse = False
                     SendJobInf.ScanConfiguration.IsNoImageAreaErase = False
-                    Return True
                 Else
                     Return False
                 End If
@@ -577,20 +576,15 @@ Namespace Utility
                             ilist = CInt(htuserList.Item(authno))
 
                             authcounter = userLst(ilist).AuthCounter
-                            ' This only checks that some AuthCounter in the document has a
-                            ' TotalCounterList. It does not check that this one does.
-                            resultnode = doc.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterList")
+                            ' This checks that this AuthCounter has a TotalCounterList.
+                            resultnode = node.SelectSingleNode("TotalCounterList")
                             If (resultnode IsNot Nothing) Then
                                 authcounter.TotalCounterList = Nothing
                                 ' The user's list is replaced, not merged, so counters from an
                                 ' earlier call are dropped.
                                 authcounter.TotalCounterList = New ccl.Device.UserAuth.Parameter.CTypeCounterCollection
-                                ' The Cnt-th TotalCounterList is paired with the Cnt-th
-                                ' AuthCounter. For example, Cnt = 1 takes the second list in the
-                                ' document. This is only correct when every AuthCounter has one.
-                                ' If Item returns Nothing, the For Each throws and the whole call
-                                ' returns 0.
-                                resultvalue2 = doc.SelectNodes("//AuthCounterList/AuthCounter/TotalCounterList").Item(Cnt)
+                                ' The TotalCounterList is this AuthCounter's own.
+                                resultvalue2 = resultnode
                                 subCnt = 0
                                 ' Iterating an XmlNode walks its child nodes. Whitespace text or
                                 ' other children with no Type element are skipped.
@@ -608,11 +602,11 @@ Namespace Utility
 
                                 Next node2
                             End If
-                            resultnode = doc.SelectSingleNode("//AuthCounterList/AuthCounter/CopyCounterList")
+                            resultnode = node.SelectSingleNode("CopyCounterList")
                             If (resultnode IsNot Nothing) Then
                                 authcounter.CopyCounterList = Nothing
                                 authcounter.CopyCounterList = New ccl.Device.UserAuth.Parameter.CTypeCounterCollection
-                                resultvalue2 = doc.SelectNodes("//AuthCounterList/AuthCounter/CopyCounterList").Item(Cnt)
+                                resultvalue2 = resultnode
                                 subCnt = 0
                                 For Each node2 As XmlNode In resultvalue2
                                     If (node2.SelectSingleNode("Type") Is Nothing) Then
@@ -626,11 +620,11 @@ Namespace Utility
                                 Next node2
                             End If
 
-                            resultnode = doc.SelectSingleNode("//AuthCounterList/AuthCounter/PrintCounterList")
+                            resultnode = node.SelectSingleNode("PrintCounterList")
                             If (resultnode IsNot Nothing) Then
                                 authcounter.PrintCounterList = Nothing
                                 authcounter.PrintCounterList = New ccl.Device.UserAuth.Parameter.CTypeCounterCollection
-                                resultvalue2 = doc.SelectNodes("//AuthCounterList/AuthCounter/PrintCounterList").Item(Cnt)
+                                resultvalue2 = resultnode
                                 subCnt = 0
                                 For Each node2 As XmlNode In resultvalue2
                                     If (node2.SelectSingleNode("Type") Is Nothing) Then
@@ -644,11 +638,11 @@ Namespace Utility
                                 Next node2
                             End If
 
-                            resultnode = doc.SelectSingleNode("//AuthCounterList/AuthCounter/ScanFaxCounterList")
+                            resultnode = node.SelectSingleNode("ScanFaxCounterList")
                             If (resultnode IsNot Nothing) Then
                                 authcounter.ScanFaxCounterList = Nothing
                                 authcounter.ScanFaxCounterList = New ccl.Device.UserAuth.Parameter.CTypeCounterCollection
-                                resultvalue2 = doc.SelectNodes("//AuthCounterList/AuthCounter/ScanFaxCounterList").Item(Cnt)
+                                resultvalue2 = resultnode
                                 subCnt = 0
                                 For Each node2 As XmlNode In resultvalue2
                                     If (node2.SelectSingleNode("Type") Is Nothing) Then
