@@ -63,19 +63,17 @@ Partial Public Class CMessageUtility
                     Dim AuthCounter As Device.UserAuth.Parameter.CAuthCounter = userLst.Item(userIndex).AuthCounter
 
                     Dim TypeCounter As Device.UserAuth.Parameter.CTypeCounter
-                    ' This presence test covers the whole document. If any AuthCounter has a
-                    ' TotalCounterList, the list is rebuilt for every matched user.
-                    node = doc.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterList")
+                    ' This presence test covers the current AuthCounter. If it has a
+                    ' TotalCounterList, the list is rebuilt for the matched user.
+                    node = xn.SelectSingleNode("TotalCounterList")
                     If Not node Is Nothing Then
 
                         AuthCounter.TotalCounterList = Nothing
                         ' The list is replaced, not appended to, so a repeat call does not
                         ' duplicate entries.
                         AuthCounter.TotalCounterList = New Device.UserAuth.Parameter.CTypeCounterCollection()
-                        ' The count-th TotalCounterList lines up with the current AuthCounter only
-                        ' if every AuthCounter carries one. Otherwise Item returns Nothing, the
-                        ' For Each throws, and the method returns 0.
-                        Dim TotalNodeList As XmlNode = doc.SelectNodes("//AuthCounterList/AuthCounter/TotalCounterList").Item(count)
+                        ' The TotalCounterList is taken from the current AuthCounter.
+                        Dim TotalNodeList As XmlNode = node
                         Dim j As Integer = 0
                         For Each xnToal As XmlNode In TotalNodeList
                             ' Only children that have a Type are copied. A child with Type but no
@@ -92,12 +90,12 @@ Partial Public Class CMessageUtility
                         Next
                     End If
 
-                    node = doc.SelectSingleNode("//AuthCounterList/AuthCounter/CopyCounterList")
+                    node = xn.SelectSingleNode("CopyCounterList")
                     If Not node Is Nothing Then
 
                         AuthCounter.CopyCounterList = Nothing
                         AuthCounter.CopyCounterList = New Device.UserAuth.Parameter.CTypeCounterCollection()
-                        Dim TotalNodeList As XmlNode = doc.SelectNodes("//AuthCounterList/AuthCounter/CopyCounterList").Item(count)
+                        Dim TotalNodeList As XmlNode = node
                         Dim j As Integer = 0
                         For Each xnToal As XmlNode In TotalNodeList
                             If Not xnToal.SelectSingleNode("Type") Is Nothing Then
@@ -110,11 +108,11 @@ Partial Public Class CMessageUtility
                         Next
                     End If
 
-                    node = doc.SelectSingleNode("//AuthCounterList/AuthCounter/PrintCounterList")
+                    node = xn.SelectSingleNode("PrintCounterList")
                     If Not node Is Nothing Then
                         AuthCounter.PrintCounterList = Nothing
                         AuthCounter.PrintCounterList = New Device.UserAuth.Parameter.CTypeCounterCollection()
-                        Dim TotalNodeList As XmlNode = doc.SelectNodes("//AuthCounterList/AuthCounter/PrintCounterList").Item(count)
+                        Dim TotalNodeList As XmlNode = node
                         Dim j As Integer = 0
                         For Each xnToal As XmlNode In TotalNodeList
                             If Not xnToal.SelectSingleNode("Type") Is Nothing Then
@@ -127,11 +125,11 @@ Partial Public Class CMessageUtility
                         Next
                     End If
 
-                    node = doc.SelectSingleNode("//AuthCounterList/AuthCounter/ScanFaxCounterList")
+                    node = xn.SelectSingleNode("ScanFaxCounterList")
                     If Not node Is Nothing Then
                         AuthCounter.ScanFaxCounterList = Nothing
                         AuthCounter.ScanFaxCounterList = New Device.UserAuth.Parameter.CTypeCounterCollection()
-                        Dim TotalNodeList As XmlNode = doc.SelectNodes("//AuthCounterList/AuthCounter/ScanFaxCounterList").Item(count)
+                        Dim TotalNodeList As XmlNode = node
                         Dim j As Integer = 0
                         For Each xnToal As XmlNode In TotalNodeList
                             If Not xnToal.SelectSingleNode("Type") Is Nothing Then
@@ -144,21 +142,21 @@ Partial Public Class CMessageUtility
                         Next
                     End If
 
-                    node = doc.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/Nin1TotalRate")
+                    node = xn.SelectSingleNode("TotalCounterData/Nin1TotalRate")
                     If Not node Is Nothing Then
-                        AuthCounter.TotalCounterData.Nin1TotalRate = node.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/Nin1TotalRate").InnerText
+                        AuthCounter.TotalCounterData.Nin1TotalRate = node.InnerText
                     End If
 
-                    node = doc.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/DuplexTotalRate")
+                    node = xn.SelectSingleNode("TotalCounterData/DuplexTotalRate")
                     If Not node Is Nothing Then
-                        AuthCounter.TotalCounterData.DuplexTotalRate = node.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/DuplexTotalRate").InnerText
+                        AuthCounter.TotalCounterData.DuplexTotalRate = node.InnerText
                     End If
 
-                    node = doc.SelectSingleNode("//AuthCounterList/AuthCounter/OtherCounterList")
+                    node = xn.SelectSingleNode("OtherCounterList")
                     If Not node Is Nothing Then
                         AuthCounter.OtherCounterList = Nothing
                         AuthCounter.OtherCounterList = New Device.UserAuth.Parameter.CTypeCounterCollection()
-                        Dim TotalNodeList As XmlNode = doc.SelectNodes("//AuthCounterList/AuthCounter/OtherCounterList").Item(count)
+                        Dim TotalNodeList As XmlNode = node
                         Dim j As Integer = 0
                         For Each xnToal As XmlNode In TotalNodeList
                             If Not xnToal.SelectSingleNode("Type") Is Nothing Then
@@ -173,7 +171,7 @@ Partial Public Class CMessageUtility
                     AuthCounter = Nothing
                 End If
                 ' count advances for every AuthCounter, matched or not, to keep the positional
-                ' lookups aligned.
+                ' AuthNo lookup aligned.
                 count += 1
             Next
             ' With three AuthCounter elements and one known user, this returns 3.
@@ -220,7 +218,7 @@ Partial Public Class CMessageUtility
                     Dim TrackCounter As Device.UserAuth.Parameter.CTrackCounter = trackLst.Item(trackIndex).TrackCounter
 
                     Dim TypeCounter As Device.UserAuth.Parameter.CTypeCounter
-                    node = doc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterList")
+                    node = xn.SelectSingleNode("TotalCounterList")
                     If Not node Is Nothing Then
 
                         TrackCounter.TotalCounterList = Nothing
@@ -228,7 +226,7 @@ Partial Public Class CMessageUtility
                         ' Lines up with the current TrackCounter only if every TrackCounter
                         ' carries a TotalCounterList. A Nothing here throws and returns 0, while
                         ' earlier tracks stay updated.
-                        Dim TotalNodeList As XmlNode = doc.SelectNodes("//TrackCounterList/TrackCounter/TotalCounterList").Item(count)
+                        Dim TotalNodeList As XmlNode = node
                         Dim j As Integer = 0
                         For Each xnToal As XmlNode In TotalNodeList
                             If Not xnToal.SelectSingleNode("Type") Is Nothing Then
@@ -241,12 +239,12 @@ Partial Public Class CMessageUtility
                         Next
                     End If
 
-                    node = doc.SelectSingleNode("//TrackCounterList/TrackCounter/CopyCounterList")
+                    node = xn.SelectSingleNode("CopyCounterList")
                     If Not node Is Nothing Then
 
                         TrackCounter.CopyCounterList = Nothing
                         TrackCounter.CopyCounterList = New Device.UserAuth.Parameter.CTypeCounterCollection()
-                        Dim TotalNodeList As XmlNode = doc.SelectNodes("//TrackCounterList/TrackCounter/CopyCounterList").Item(count)
+                        Dim TotalNodeList As XmlNode = node
                         Dim j As Integer = 0
                         For Each xnToal As XmlNode In TotalNodeList
                             If Not xnToal.SelectSingleNode("Type") Is Nothing Then
@@ -259,11 +257,11 @@ Partial Public Class CMessageUtility
                         Next
                     End If
 
-                    node = doc.SelectSingleNode("//TrackCounterList/TrackCounter/PrintCounterList")
+                    node = xn.SelectSingleNode("PrintCounterList")
                     If Not node Is Nothing Then
                         TrackCounter.PrintCounterList = Nothing
                         TrackCounter.PrintCounterList = New Device.UserAuth.Parameter.CTypeCounterCollection()
-                        Dim TotalNodeList As XmlNode = doc.SelectNodes("//TrackCounterList/TrackCounter/PrintCounterList").Item(count)
+                        Dim TotalNodeList As XmlNode = node
                         Dim j As Integer = 0
                         For Each xnToal As XmlNode In TotalNodeList
                             If Not xnToal.SelectSingleNode("Type") Is Nothing Then
@@ -276,11 +274,11 @@ Partial Public Class CMessageUtility
                         Next
                     End If
 
-                    node = doc.SelectSingleNode("//TrackCounterList/TrackCounter/ScanFaxCounterList")
+                    node = xn.SelectSingleNode("ScanFaxCounterList")
                     If Not node Is Nothing Then
                         TrackCounter.ScanFaxCounterList = Nothing
                         TrackCounter.ScanFaxCounterList = New Device.UserAuth.Parameter.CTypeCounterCollection()
-                        Dim TotalNodeList As XmlNode = doc.SelectNodes("//TrackCounterList/TrackCounter/ScanFaxCounterList").Item(count)
+                        Dim TotalNodeList As XmlNode = node
                         Dim j As Integer = 0
                         For Each xnToal As XmlNode In TotalNodeList
                             If Not xnToal.SelectSingleNode("Type") Is Nothing Then
@@ -293,21 +291,21 @@ Partial Public Class CMessageUtility
                         Next
                     End If
 
-                    node = doc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/Nin1TotalRate")
+                    node = xn.SelectSingleNode("TotalCounterData/Nin1TotalRate")
                     If Not node Is Nothing Then
-                        TrackCounter.TotalCounterData.Nin1TotalRate = node.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/Nin1TotalRate").InnerText
+                        TrackCounter.TotalCounterData.Nin1TotalRate = node.InnerText
                     End If
 
-                    node = doc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/DuplexTotalRate")
+                    node = xn.SelectSingleNode("TotalCounterData/DuplexTotalRate")
                     If Not node Is Nothing Then
-                        TrackCounter.TotalCounterData.DuplexTotalRate = node.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/DuplexTotalRate").InnerText
+                        TrackCounter.TotalCounterData.DuplexTotalRate = node.InnerText
                     End If
 
-                    node = doc.SelectSingleNode("//TrackCounterList/TrackCounter/OtherTrackCounterList")
+                    node = xn.SelectSingleNode("OtherTrackCounterList")
                     If Not node Is Nothing Then
                         TrackCounter.OtherTrackCounterList = Nothing
                         TrackCounter.OtherTrackCounterList = New Device.UserAuth.Parameter.CTypeCounterCollection()
-                        Dim TotalNodeList As XmlNode = doc.SelectNodes("//TrackCounterList/TrackCounter/OtherTrackCounterList").Item(count)
+                        Dim TotalNodeList As XmlNode = node
                         Dim j As Integer = 0
                         For Each xnToal As XmlNode In TotalNodeList
                             If Not xnToal.SelectSingleNode("Type") Is Nothing Then
@@ -321,7 +319,7 @@ Partial Public Class CMessageUtility
                     End If
                     TrackCounter = Nothing
                 End If
-                ' Advances for unmatched tracks too, so later lookups stay on the right position.
+                ' Advances for unmatched tracks too, so the TrackID lookup stays on the right position.
                 count += 1
             Next
             ' Counts every TrackCounter element, not only the matched ones.

@@ -58,70 +58,68 @@ Partial Public Class CMessageUtility
             End If
 
             ' WebDav
-            DeviceNetworkSetting.WebDav.Enable = doc.SelectSingleNode("//Enable/text()").Value    '有効無効
+            DeviceNetworkSetting.WebDav.Enable = doc.SelectSingleNode("//WebDavSetting//Enable/text()").Value    '有効無効
 
             '20141023 Redmine No.13695
-            DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(doc.SelectSingleNode("//CertificationCharSet/text()"))
+            DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(doc.SelectSingleNode("//WebDavSetting//CertificationCharSet/text()"))
 
-            ' These // paths search the whole message and take the first match in document order.
-            ' They are not limited to children of WebDavSetting, so a same-named element earlier
-            ' in the message is the one read.
-            DeviceNetworkSetting.WebDav.HTTPVersionSetting = isNullStr(doc.SelectSingleNode("//HTTPVersionSetting/text()"))
+            ' These paths are read under WebDavSetting only.
+            DeviceNetworkSetting.WebDav.HTTPVersionSetting = isNullStr(doc.SelectSingleNode("//WebDavSetting//HTTPVersionSetting/text()"))
 
-            DeviceNetworkSetting.WebDav.TimeOut = isNullStr(doc.SelectSingleNode("//TimeOut/text()"))
+            DeviceNetworkSetting.WebDav.TimeOut = isNullStr(doc.SelectSingleNode("//WebDavSetting//TimeOut/text()"))
 
             '20141023 20:00 i20690対応
-            If (doc.SelectSingleNode("//Proxy/Password/text()") IsNot Nothing) Then
+            If (doc.SelectSingleNode("//WebDavSetting//Proxy/Password/text()") IsNot Nothing) Then
                 ' Password and PasswordEnable are guarded on their text node, so an empty element
                 ' leaves the current value in place. The guards below test only the element, so an
                 ' empty <PortNo/> passes Nothing to isNullStr.
-                DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(doc.SelectSingleNode("//Proxy/Password/text()"))
+                DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(doc.SelectSingleNode("//WebDavSetting//Proxy/Password/text()"))
             End If
-            If (doc.SelectSingleNode("//Proxy/PasswordEnable/text()") IsNot Nothing) Then
-                DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(doc.SelectSingleNode("//Proxy/PasswordEnable/text()"))
-            End If
-
-            If (doc.SelectSingleNode("//Proxy/PortNo") IsNot Nothing) Then
-                DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(doc.SelectSingleNode("//Proxy/PortNo/text()"))
+            If (doc.SelectSingleNode("//WebDavSetting//Proxy/PasswordEnable/text()") IsNot Nothing) Then
+                DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(doc.SelectSingleNode("//WebDavSetting//Proxy/PasswordEnable/text()"))
             End If
 
-            If (doc.SelectSingleNode("//Proxy/ServerAddress") IsNot Nothing) Then
-                DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(doc.SelectSingleNode("//Proxy/ServerAddress/text()"))
+            If (doc.SelectSingleNode("//WebDavSetting//Proxy/PortNo") IsNot Nothing) Then
+                DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(doc.SelectSingleNode("//WebDavSetting//Proxy/PortNo/text()"))
             End If
 
-            If (doc.SelectSingleNode("//Proxy/UserName") IsNot Nothing) Then
-                DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(doc.SelectSingleNode("//Proxy/UserName/text()"))
+            If (doc.SelectSingleNode("//WebDavSetting//Proxy/ServerAddress") IsNot Nothing) Then
+                DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(doc.SelectSingleNode("//WebDavSetting//Proxy/ServerAddress/text()"))
             End If
 
-            If (doc.SelectSingleNode("//ChunkSend") IsNot Nothing) Then
-                DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(doc.SelectSingleNode("//ChunkSend/text()"))
+            If (doc.SelectSingleNode("//WebDavSetting//Proxy/UserName") IsNot Nothing) Then
+                DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(doc.SelectSingleNode("//WebDavSetting//Proxy/UserName/text()"))
+            End If
+
+            If (doc.SelectSingleNode("//WebDavSetting//ChunkSend") IsNot Nothing) Then
+                DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(doc.SelectSingleNode("//WebDavSetting//ChunkSend/text()"))
             End If
 
             '20150827 認証強度
-            If (doc.SelectSingleNode("//VerificationStrength/ExpirationDate") IsNot Nothing) Then
+            If (doc.SelectSingleNode("//WebDavSetting//VerificationStrength/ExpirationDate") IsNot Nothing) Then
                 ' Each VerificationStrength field is written only when its element exists. Absent
                 ' ones keep whatever the object already held.
-                DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = isNullStr(doc.SelectSingleNode("//VerificationStrength/ExpirationDate/text()"))
+                DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = isNullStr(doc.SelectSingleNode("//WebDavSetting//VerificationStrength/ExpirationDate/text()"))
             End If
 
             '20150827 認証強度
-            If (doc.SelectSingleNode("//VerificationStrength/CN") IsNot Nothing) Then
-                DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(doc.SelectSingleNode("//VerificationStrength/CN/text()"))
+            If (doc.SelectSingleNode("//WebDavSetting//VerificationStrength/CN") IsNot Nothing) Then
+                DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(doc.SelectSingleNode("//WebDavSetting//VerificationStrength/CN/text()"))
             End If
 
             '20150827 認証強度
-            If (doc.SelectSingleNode("//VerificationStrength/KeyDirections") IsNot Nothing) Then
-                DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = isNullStr(doc.SelectSingleNode("//VerificationStrength/KeyDirections/text()"))
+            If (doc.SelectSingleNode("//WebDavSetting//VerificationStrength/KeyDirections") IsNot Nothing) Then
+                DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = isNullStr(doc.SelectSingleNode("//WebDavSetting//VerificationStrength/KeyDirections/text()"))
             End If
 
             '20150827 認証強度
-            If (doc.SelectSingleNode("//VerificationStrength/Chain") IsNot Nothing) Then
-                DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(doc.SelectSingleNode("//VerificationStrength/Chain/text()"))
+            If (doc.SelectSingleNode("//WebDavSetting//VerificationStrength/Chain") IsNot Nothing) Then
+                DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(doc.SelectSingleNode("//WebDavSetting//VerificationStrength/Chain/text()"))
             End If
 
             '20150827 認証強度
-            If (doc.SelectSingleNode("//VerificationStrength/LapseConfirmation") IsNot Nothing) Then
-                DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = isNullStr(doc.SelectSingleNode("//VerificationStrength/LapseConfirmation/text()"))
+            If (doc.SelectSingleNode("//WebDavSetting//VerificationStrength/LapseConfirmation") IsNot Nothing) Then
+                DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = isNullStr(doc.SelectSingleNode("//WebDavSetting//VerificationStrength/LapseConfirmation/text()"))
             End If
 
             ' True only when every step above ran without an exception.

@@ -65,18 +65,18 @@ Namespace Utility
                             dns = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.AdminSetting.Network.Parameter.CDnsServer
                             ' The path starts with "//", so it searches the whole document, not
                             ' just under dXmlNode. col moves through those document-wide matches
-                            ' in step with the loop, so the n-th Server node takes the n-th Index,
-                            ' IpAddress and Priority text found anywhere in the message.
-                            ' XmlNodeList.Item returns Nothing past the end, which is why Priority
-                            ' is tested before use.
+                            ' in step with the loop, so the n-th Server node takes the n-th Index and
+                            ' IpAddress text found anywhere in the message. Priority is read from this
+                            ' Server node and tested before use.
                             dns.Index = isNullStr(dXmlNode.SelectNodes("//Server/Index/text()", tmp_nsmgr).Item(col))
                             dns.IpAddress = isNullStr(dXmlNode.SelectNodes("//Server/IpAddress/text()", tmp_nsmgr).Item(col))
-                            If Not dXmlNode.SelectNodes("//Server/Priority/text()", tmp_nsmgr).Item(col) Is Nothing Then
-                                dns.Priority = isNullStr(dXmlNode.SelectNodes("//Server/Priority/text()", tmp_nsmgr).Item(col))
+                            If Not dXmlNode.SelectSingleNode("Priority/text()", tmp_nsmgr) Is Nothing Then
+                                dns.Priority = isNullStr(dXmlNode.SelectSingleNode("Priority/text()", tmp_nsmgr))
                             End If
                             .DNSServerList.Add(dns.Copy)
                             col += 1
                         Next
+                        Dim dnsIpv4Count As Integer = col
 
                         .DNSIpv6ServerList = Nothing
                         .DNSIpv6ServerList = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.AdminSetting.Network.Parameter.CDNSIpv6ServerList
@@ -91,11 +91,10 @@ Namespace Utility
                             col += 1
                         Next
 
-                        ' col here is the count left by both loops above. Empty servers are
-                        ' appended to DNSServerList while col is at most 7. For example, one
-                        ' Server node leaves col at 2 and adds six empty entries (2 through 7). If
-                        ' col is already past 7, nothing is added.
-                        For col = col To 7
+                        ' dnsIpv4Count is the number of servers the first loop read. Empty servers are
+                        ' appended to DNSServerList from it through 7. For example, one Server node adds
+                        ' seven empty entries (1 through 7). At 8 or more, nothing is added.
+                        For col = dnsIpv4Count To 7
                             dns = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.AdminSetting.Network.Parameter.CDnsServer
                             .DNSServerList.Add(dns.Copy)
                         Next
@@ -308,12 +307,12 @@ Namespace Utility
                         Dim dXmlNode As XmlNode
                         For Each dXmlNode In tmp_xmlNode_s
                             Dim wins As New DRADEVIO.bt.psa.v4.DataObjectV74.Device.AdminSetting.Network.Parameter.CWinsServer
-                            ' As in the DNS lists, col pairs each Server node with the col-th
-                            ' Index, IpAddress and Priority text in the whole document.
+                            ' As in the DNS lists, col pairs each Server node with the col-th Index and
+                            ' IpAddress text in the whole document.
                             wins.Index = isNullStr(dXmlNode.SelectNodes("//Server/Index/text()", nsmgr).Item(col))
                             wins.IpAddress = isNullStr(dXmlNode.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(col))
-                            If Not dXmlNode.SelectNodes("//Server/Priority/text()", nsmgr).Item(col) Is Nothing Then
-                                wins.Priority = isNullStr(dXmlNode.SelectNodes("//Server/Priority/text()", nsmgr).Item(col))
+                            If Not dXmlNode.SelectSingleNode("Priority/text()", nsmgr) Is Nothing Then
+                                wins.Priority = isNullStr(dXmlNode.SelectSingleNode("Priority/text()", nsmgr))
                             End If
 
                             .WinsServerList.Add(wins.Copy)

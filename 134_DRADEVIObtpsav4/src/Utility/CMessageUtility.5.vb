@@ -113,37 +113,37 @@ Namespace Utility
 
                 xmlNode = xml.SelectSingleNode("//Panel/FaxDisplay")
                 If xmlNode IsNot Nothing Then
-                    xmlNode = xml.SelectSingleNode("//Panel/FaxDisplay/AddressType")
+                    xmlNode = xml.SelectSingleNode("//Panel/FaxDisplay/AddressType/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.FaxDisplay.AddressType = xmlNode.Value
                     End If
 
-                    xmlNode = xml.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay")
+                    xmlNode = xml.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.FaxDisplay.AutoChangeReceiveDisplay = xmlNode.Value
                     End If
 
-                    xmlNode = xml.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay")
+                    xmlNode = xml.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.FaxDisplay.AutoChangeSendDisplay = xmlNode.Value
                     End If
 
-                    xmlNode = xml.SelectSingleNode("//Panel/FaxDisplay/Display")
+                    xmlNode = xml.SelectSingleNode("//Panel/FaxDisplay/Display/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.FaxDisplay.Display = xmlNode.Value
                     End If
 
-                    xmlNode = xml.SelectSingleNode("//Panel/FaxDisplay/Page")
+                    xmlNode = xml.SelectSingleNode("//Panel/FaxDisplay/Page/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.FaxDisplay.Page = xmlNode.Value
                     End If
 
-                    xmlNode = xml.SelectSingleNode("//Panel/FaxDisplay/SearchKey")
+                    xmlNode = xml.SelectSingleNode("//Panel/FaxDisplay/SearchKey/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.FaxDisplay.SearchKey = xmlNode.Value
                     End If
 
-                    xmlNode = xml.SelectSingleNode("//Panel/FaxDisplay/WellUse")
+                    xmlNode = xml.SelectSingleNode("//Panel/FaxDisplay/WellUse/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.FaxDisplay.WellUse = xmlNode.Value
                     End If
@@ -151,17 +151,17 @@ Namespace Utility
 
                 xmlNode = xml.SelectSingleNode("//Panel/InitialMode")
                 If xmlNode IsNot Nothing Then
-                    xmlNode = xml.SelectSingleNode("//Panel/InitialMode/Copy")
+                    xmlNode = xml.SelectSingleNode("//Panel/InitialMode/Copy/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.InitialMode.CopyInfo = xmlNode.Value
                     End If
 
-                    xmlNode = xml.SelectSingleNode("//Panel/InitialMode/Fax")
+                    xmlNode = xml.SelectSingleNode("//Panel/InitialMode/Fax/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.InitialMode.Fax = xmlNode.Value
                     End If
 
-                    xmlNode = xml.SelectSingleNode("//Panel/InitialMode/Scan")
+                    xmlNode = xml.SelectSingleNode("//Panel/InitialMode/Scan/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.InitialMode.Scan = xmlNode.Value
                     End If
@@ -169,17 +169,17 @@ Namespace Utility
 
                 xmlNode = xml.SelectSingleNode("//Panel/NextJobReset")
                 If xmlNode IsNot Nothing Then
-                    xmlNode = xml.SelectSingleNode("//Panel/NextJobReset/Direction")
+                    xmlNode = xml.SelectSingleNode("//Panel/NextJobReset/Direction/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.NextJobReset.Direction = xmlNode.Value
                     End If
 
-                    xmlNode = xml.SelectSingleNode("//Panel/NextJobReset/Send")
+                    xmlNode = xml.SelectSingleNode("//Panel/NextJobReset/Send/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.NextJobReset.Send = xmlNode.Value
                     End If
 
-                    xmlNode = xml.SelectSingleNode("//Panel/NextJobReset/Staple")
+                    xmlNode = xml.SelectSingleNode("//Panel/NextJobReset/Staple/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.NextJobReset.Staple = xmlNode.Value
                     End If
@@ -187,27 +187,27 @@ Namespace Utility
 
                 xmlNode = xml.SelectSingleNode("//Panel/ScanDisplay")
                 If xmlNode IsNot Nothing Then
-                    xmlNode = xml.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay")
+                    xmlNode = xml.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.ScanDisplay.AddressTypeDisplay = xmlNode.Value
                     End If
 
-                    xmlNode = xml.SelectSingleNode("//Panel/ScanDisplay/Display")
+                    xmlNode = xml.SelectSingleNode("//Panel/ScanDisplay/Display/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.ScanDisplay.Display = xmlNode.Value
                     End If
 
-                    xmlNode = xml.SelectSingleNode("//Panel/ScanDisplay/Page")
+                    xmlNode = xml.SelectSingleNode("//Panel/ScanDisplay/Page/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.ScanDisplay.Page = xmlNode.Value
                     End If
 
-                    xmlNode = xml.SelectSingleNode("//Panel/ScanDisplay/SearchKey")
+                    xmlNode = xml.SelectSingleNode("//Panel/ScanDisplay/SearchKey/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.ScanDisplay.SearchKey = xmlNode.Value
                     End If
 
-                    xmlNode = xml.SelectSingleNode("//Panel/ScanDisplay/WellUse")
+                    xmlNode = xml.SelectSingleNode("//Panel/ScanDisplay/WellUse/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.ScanDisplay.WellUse = xmlNode.Value
                     End If
@@ -215,17 +215,17 @@ Namespace Utility
 
                 xmlNode = xml.SelectSingleNode("//Panel/SystemAutoReset")
                 If xmlNode IsNot Nothing Then
-                    xmlNode = xml.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo")
+                    xmlNode = xml.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.SystemAutoReset.DefaultInfo = xmlNode.Value
                     End If
 
-                    xmlNode = xml.SelectSingleNode("//Panel/SystemAutoReset/Enable")
+                    xmlNode = xml.SelectSingleNode("//Panel/SystemAutoReset/Enable/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.SystemAutoReset.Enable = xmlNode.Value
                     End If
 
-                    xmlNode = xml.SelectSingleNode("//Panel/SystemAutoReset/Time")
+                    xmlNode = xml.SelectSingleNode("//Panel/SystemAutoReset/Time/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.SystemAutoReset.Time = xmlNode.Value
                     End If
@@ -253,11 +253,18 @@ Namespace Utility
                 End If
 
                 ' SelectNodes returns an empty list rather than Nothing, so this block always runs
-                ' and SoftKeySetting is always replaced with a fresh object.
+                ' and SoftKeySetting is always replaced with a fresh object that keeps the values read above.
                 xmlList = xml.SelectNodes("//SoftKeySetting/SoftkeyList/Softkey")
                 If xmlList IsNot Nothing Then
+                    Dim oldSoftKeySetting As DRADEVIO.bt.psa.v4.DataObjectV74.Device.AdminSetting.Permanent.Parameter.CSoftKeySetting = Panel.SoftKeySetting
                     Panel.SoftKeySetting = Nothing
                     Panel.SoftKeySetting = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.AdminSetting.Permanent.Parameter.CSoftKeySetting
+                    If oldSoftKeySetting IsNot Nothing Then
+                        Panel.SoftKeySetting.SlideMenu = oldSoftKeySetting.SlideMenu
+                        Panel.SoftKeySetting.Tenkey = oldSoftKeySetting.Tenkey
+                        Panel.SoftKeySetting.ZoomDisplay = oldSoftKeySetting.ZoomDisplay
+                        Panel.SoftKeySetting.SlideMenuTheme = oldSoftKeySetting.SlideMenuTheme
+                    End If
                     ' Each Softkey must contain Key and Index. If either is missing,
                     ' SelectSingleNode yields Nothing, InnerText throws, and the method returns
                     ' False with the list partly filled.
@@ -501,18 +508,16 @@ Namespace Utility
 
                 For Each xmlNode In xmlList
                     GroupAffiliationApp = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.AdminSetting.Permanent.Parameter.CGroupAffiliationApp
-                    ' The element check guards only against too few elements. An element with no
-                    ' text still passes, and reading its text then throws. Values are paired by
-                    ' position across the whole document, so a missing child in one entry shifts
-                    ' the values of later entries.
-                    If xmlNode.SelectNodes("//GroupAffiliationApp/AppId", xmlns).Item(i) IsNot Nothing Then
-                        GroupAffiliationApp.AppId = xmlNode.SelectNodes("//GroupAffiliationApp/AppId/text()", xmlns).Item(i).Value
+                    ' Each child is read from this GroupAffiliationApp; a missing or empty one leaves the
+                    ' field at the value it got from New.
+                    If xmlNode.SelectSingleNode("AppId/text()", xmlns) IsNot Nothing Then
+                        GroupAffiliationApp.AppId = xmlNode.SelectSingleNode("AppId/text()", xmlns).Value
                     End If
-                    If xmlNode.SelectNodes("//GroupAffiliationApp/AppName", xmlns).Item(i) IsNot Nothing Then
-                        GroupAffiliationApp.AppName = xmlNode.SelectNodes("//GroupAffiliationApp/AppName/text()", xmlns).Item(i).Value
+                    If xmlNode.SelectSingleNode("AppName/text()", xmlns) IsNot Nothing Then
+                        GroupAffiliationApp.AppName = xmlNode.SelectSingleNode("AppName/text()", xmlns).Value
                     End If
-                    If xmlNode.SelectNodes("//GroupAffiliationApp/AppGroupIndex", xmlns).Item(i) IsNot Nothing Then
-                        GroupAffiliationApp.AppGroupIndex = xmlNode.SelectNodes("//GroupAffiliationApp/AppGroupIndex/text()", xmlns).Item(i).Value
+                    If xmlNode.SelectSingleNode("AppGroupIndex/text()", xmlns) IsNot Nothing Then
+                        GroupAffiliationApp.AppGroupIndex = xmlNode.SelectSingleNode("AppGroupIndex/text()", xmlns).Value
                     End If
                     GroupAffiliationAppList.Add(GroupAffiliationApp)
                     i += 1

@@ -45,67 +45,67 @@ Namespace Utility
                 End If
 
                 'DateTimeInfo要素の取得(DataTime->Time->Year)
-                nodesDateInfo = doc.SelectSingleNode("//DateTime/Time/Year")
+                nodesDateInfo = doc.SelectSingleNode("//DateTime/Time/Year/text()")
                 If Not nodesDateInfo Is Nothing Then
                     SystemPermanentSetting.ComDateTime.Year = nodesDateInfo.Value
                 End If
 
                 'DateTimeInfo要素の取得(DataTime->Time->Month)
-                nodesDateInfo = doc.SelectSingleNode("//DateTime/Time/Month")
+                nodesDateInfo = doc.SelectSingleNode("//DateTime/Time/Month/text()")
                 If Not nodesDateInfo Is Nothing Then
                     SystemPermanentSetting.ComDateTime.Month = nodesDateInfo.Value
                 End If
 
                 'DateTimeInfo要素の取得(DataTime->Time->Day)
-                nodesDateInfo = doc.SelectSingleNode("//DateTime/Time/Day")
+                nodesDateInfo = doc.SelectSingleNode("//DateTime/Time/Day/text()")
                 If Not nodesDateInfo Is Nothing Then
                     SystemPermanentSetting.ComDateTime.Day = nodesDateInfo.Value
                 End If
 
                 'DateTimeInfo要素の取得(DataTime->Time->Hour)
-                nodesDateInfo = doc.SelectSingleNode("//DateTime/Time/Hour")
+                nodesDateInfo = doc.SelectSingleNode("//DateTime/Time/Hour/text()")
                 If Not nodesDateInfo Is Nothing Then
                     SystemPermanentSetting.ComDateTime.Hour = nodesDateInfo.Value
                 End If
 
                 'DateTimeInfo要素の取得(DataTime->Time->Minute)
-                nodesDateInfo = doc.SelectSingleNode("//DateTime/Time/Minute")
+                nodesDateInfo = doc.SelectSingleNode("//DateTime/Time/Minute/text()")
                 If Not nodesDateInfo Is Nothing Then
                     SystemPermanentSetting.ComDateTime.Minute = nodesDateInfo.Value
                 End If
 
                 'DateTimeInfo要素の取得(DataTime->Time->TimeZone2->Enable)
-                nodesDateInfo = doc.SelectSingleNode("//DateTime/Time/TimeZone2/Enable")
+                nodesDateInfo = doc.SelectSingleNode("//DateTime/Time/TimeZone2/Enable/text()")
                 If Not nodesDateInfo Is Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Enable = nodesDateInfo.Value
                 End If
 
                 'DateTimeInfo要素の取得(DataTime->Time->TimeZone2->GmtDirection)
-                nodesDateInfo = doc.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection")
+                nodesDateInfo = doc.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection/text()")
                 If Not nodesDateInfo Is Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.GmtDirection = nodesDateInfo.Value
                 End If
 
                 'DateTimeInfo要素の取得(DataTime->Time->TimeZone2->Hour)
-                nodesDateInfo = doc.SelectSingleNode("//DateTime/Time/TimeZone2/Hour")
+                nodesDateInfo = doc.SelectSingleNode("//DateTime/Time/TimeZone2/Hour/text()")
                 If Not nodesDateInfo Is Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Hour = nodesDateInfo.Value
                 End If
 
                 'DateTimeInfo要素の取得(DataTime->Time->TimeZone2->Minute)
-                nodesDateInfo = doc.SelectSingleNode("//DateTime/Time/TimeZone2/Minute")
+                nodesDateInfo = doc.SelectSingleNode("//DateTime/Time/TimeZone2/Minute/text()")
                 If Not nodesDateInfo Is Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Minute = nodesDateInfo.Value
                 End If
 
                 'DateTimeInfo要素の取得(DataTime->SummerTime->Enable)
-                nodesDateInfo = doc.SelectSingleNode("//DateTime/SummerTime/Enable")
+                nodesDateInfo = doc.SelectSingleNode("//DateTime/SummerTime/Enable/text()")
                 If Not nodesDateInfo Is Nothing Then
                     SystemPermanentSetting.SummerTime.Enable = nodesDateInfo.Value
                 End If
 
                 'DateTimeInfo要素の取得(DataTime->SummerTime->Value)
-                nodesDateInfo = doc.SelectSingleNode("//DateTime/SummerTime/Value")
+                nodesDateInfo = doc.SelectSingleNode("//DateTime/SummerTime/Value/text()")
                 If Not nodesDateInfo Is Nothing Then
                     SystemPermanentSetting.SummerTime.Value = nodesDateInfo.Value
                 End If

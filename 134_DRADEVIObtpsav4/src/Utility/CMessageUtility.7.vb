@@ -30,7 +30,7 @@ Namespace Utility
                             ) As Boolean
 
             ' Fills FeedTrayStatusList with one entry per FeedTrayStatus under
-            ' OutputTrayStatusList. It returns False if reading any field throws. LoadXml sits
+            ' FeedTrayStatusList. It returns False if reading any field throws. LoadXml sits
             ' outside the Try, so malformed XML raises XmlException to the caller instead of
             ' returning False.
             Dim document As New XmlDocument
@@ -47,7 +47,7 @@ Namespace Utility
                 Dim i As Integer = 0
                 ' Each matched node becomes one list entry. With no matches the list is empty and
                 ' the result is still True.
-                nodeList = document.SelectNodes("//OutputTrayStatusList/FeedTrayStatus")
+                nodeList = document.SelectNodes("//FeedTrayStatusList/FeedTrayStatus")
                 FeedTrayStatusList = Nothing
                 ' The list is replaced before the loop, so after a failure the caller holds a new
                 ' list with only the trays read before the error.
@@ -109,7 +109,7 @@ Namespace Utility
             Try
                 Dim OutputTray As COutputTray
                 Dim i As Integer = 0
-                nodeList = document.SelectNodes("//Toner/TonerStatusList/OutputTrayStatus")
+                nodeList = document.SelectNodes("//OutputTrayStatusList/OutputTrayStatus")
                 OutputTrayStatusList = Nothing
                 OutputTrayStatusList = New COutputTrayStatusList
                 For Each childnode As XmlNode In nodeList
