@@ -583,77 +583,76 @@ Namespace Utility
                     Return False
                 End If
 
-                ' Enable, CertificationCharSet and TimeOut are looked up anywhere in the reply,
-                ' not only under WebDavSetting, so the first match in document order is used. An
+                ' Enable, CertificationCharSet and TimeOut are looked up under WebDavSetting only. An
                 ' Enable element without text throws and returns False.
-                DeviceNetworkSetting.WebDav.Enable = (xmlDoc.SelectSingleNode("//Enable/text()")).Value
+                DeviceNetworkSetting.WebDav.Enable = (node.SelectSingleNode(".//Enable/text()")).Value
 
-                DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(xmlDoc.SelectSingleNode("//CertificationCharSet/text()"))
-                DeviceNetworkSetting.WebDav.TimeOut = isNullStr(xmlDoc.SelectSingleNode("//TimeOut/text()"))
+                DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(node.SelectSingleNode(".//CertificationCharSet/text()"))
+                DeviceNetworkSetting.WebDav.TimeOut = isNullStr(node.SelectSingleNode(".//TimeOut/text()"))
 
                 'Proxy、ChunkSendの存在チェック
-                If Not xmlDoc.SelectSingleNode("//Proxy/Password/text()") Is Nothing Then
+                If Not node.SelectSingleNode(".//Proxy/Password/text()") Is Nothing Then
                     ' For Password and PasswordEnable the text node is tested, so an empty element
                     ' keeps the old value. For PortNo, ServerAddress, UserName, ChunkSend and the
                     ' VerificationStrength fields only the element is tested, so an empty element
                     ' passes Nothing to isNullStr.
                     DeviceNetworkSetting.WebDav.Proxy.Password = _
-                        isNullStr(xmlDoc.SelectSingleNode("//Proxy/Password/text()"))
+                        isNullStr(node.SelectSingleNode(".//Proxy/Password/text()"))
                 End If
 
-                If Not xmlDoc.SelectSingleNode("//Proxy/PasswordEnable/text()") Is Nothing Then
+                If Not node.SelectSingleNode(".//Proxy/PasswordEnable/text()") Is Nothing Then
                     DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = _
-                        isNullStr(xmlDoc.SelectSingleNode("//Proxy/PasswordEnable/text()"))
+                        isNullStr(node.SelectSingleNode(".//Proxy/PasswordEnable/text()"))
                 End If
 
-                If Not xmlDoc.SelectSingleNode("//Proxy/PortNo") Is Nothing Then
+                If Not node.SelectSingleNode(".//Proxy/PortNo") Is Nothing Then
                     DeviceNetworkSetting.WebDav.Proxy.PortNo = _
-                        isNullStr(xmlDoc.SelectSingleNode("//Proxy/PortNo/text()"))
+                        isNullStr(node.SelectSingleNode(".//Proxy/PortNo/text()"))
                 End If
 
-                If Not xmlDoc.SelectSingleNode("//Proxy/ServerAddress") Is Nothing Then
+                If Not node.SelectSingleNode(".//Proxy/ServerAddress") Is Nothing Then
                     DeviceNetworkSetting.WebDav.Proxy.ServerAddress = _
-                        isNullStr(xmlDoc.SelectSingleNode("//Proxy/ServerAddress/text()"))
+                        isNullStr(node.SelectSingleNode(".//Proxy/ServerAddress/text()"))
                 End If
 
-                If Not xmlDoc.SelectSingleNode("//Proxy/UserName") Is Nothing Then
+                If Not node.SelectSingleNode(".//Proxy/UserName") Is Nothing Then
                     DeviceNetworkSetting.WebDav.Proxy.UserName = _
-                        isNullStr(xmlDoc.SelectSingleNode("//Proxy/UserName/text()"))
+                        isNullStr(node.SelectSingleNode(".//Proxy/UserName/text()"))
                 End If
 
-                If Not xmlDoc.SelectSingleNode("//ChunkSend") Is Nothing Then
+                If Not node.SelectSingleNode(".//ChunkSend") Is Nothing Then
                     DeviceNetworkSetting.WebDav.ChunkSend = _
-                        isNullStr(xmlDoc.SelectSingleNode("//ChunkSend/text()"))
+                        isNullStr(node.SelectSingleNode(".//ChunkSend/text()"))
                 End If
 
                 'ExpirationDate
-                If Not xmlDoc.SelectSingleNode("//VerificationStrength/ExpirationDate") Is Nothing Then
+                If Not node.SelectSingleNode(".//VerificationStrength/ExpirationDate") Is Nothing Then
                     DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = _
-                        isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/ExpirationDate/text()"))
+                        isNullStr(node.SelectSingleNode(".//VerificationStrength/ExpirationDate/text()"))
                 End If
 
                 'CN
-                If Not xmlDoc.SelectSingleNode("//VerificationStrength/CN") Is Nothing Then
+                If Not node.SelectSingleNode(".//VerificationStrength/CN") Is Nothing Then
                     DeviceNetworkSetting.WebDav.VerificationStrength.CN = _
-                        isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/CN/text()"))
+                        isNullStr(node.SelectSingleNode(".//VerificationStrength/CN/text()"))
                 End If
 
                 'KeyDirections
-                If Not xmlDoc.SelectSingleNode("//VerificationStrength/KeyDirections") Is Nothing Then
+                If Not node.SelectSingleNode(".//VerificationStrength/KeyDirections") Is Nothing Then
                     DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = _
-                        isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/KeyDirections/text()"))
+                        isNullStr(node.SelectSingleNode(".//VerificationStrength/KeyDirections/text()"))
                 End If
 
                 'Chain
-                If Not xmlDoc.SelectSingleNode("//VerificationStrength/Chain") Is Nothing Then
+                If Not node.SelectSingleNode(".//VerificationStrength/Chain") Is Nothing Then
                     DeviceNetworkSetting.WebDav.VerificationStrength.Chain = _
-                        isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/Chain/text()"))
+                        isNullStr(node.SelectSingleNode(".//VerificationStrength/Chain/text()"))
                 End If
 
                 'LapseConfirmation
-                If Not xmlDoc.SelectSingleNode("//VerificationStrength/LapseConfirmation") Is Nothing Then
+                If Not node.SelectSingleNode(".//VerificationStrength/LapseConfirmation") Is Nothing Then
                     DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = _
-                        isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/LapseConfirmation/text()"))
+                        isNullStr(node.SelectSingleNode(".//VerificationStrength/LapseConfirmation/text()"))
                 End If
 
                 ' True means WebDavSetting and Enable were found; fields whose elements are absent

@@ -415,14 +415,15 @@ Partial Public Class CMessageUtility
                     ' and Item returns Nothing when Count is past the end.
                     DNSServer.Index = isNullStr(server_elm.SelectNodes("//Server/Index/text()", xmlNSMngr).Item(Count))
                     DNSServer.IpAddress = isNullStr(server_elm.SelectNodes("//Server/IpAddress/text()", xmlNSMngr).Item(Count))
-                    ' Priority is optional. It is set only when a Count-th Priority text exists;
+                    ' Priority is optional. It is set only when this Server has Priority text;
                     ' otherwise the new CDnsServer keeps its default.
-                    If Not server_elm.SelectNodes("//Server/Priority/text()", xmlNSMngr).Item(Count) Is Nothing Then
-                        DNSServer.Priority = isNullStr(server_elm.SelectNodes("//Server/Priority/text()", xmlNSMngr).Item(Count))
+                    If Not server_elm.SelectSingleNode("Priority/text()", xmlNSMngr) Is Nothing Then
+                        DNSServer.Priority = isNullStr(server_elm.SelectSingleNode("Priority/text()", xmlNSMngr))
                     End If
                     dns.DNSServerList.Add(DNSServer.Copy)
                     Count = Count + 1
                 Next
+                Dim dnsIpv4Count As Integer = Count
                 dns.DNSIpv6ServerList = Nothing
                 dns.DNSIpv6ServerList = New CDNSIpv6ServerList()
                 For Each server_elm As XmlNode In NodeList_servers
@@ -435,10 +436,10 @@ Partial Public Class CMessageUtility
                     dns.DNSIpv6ServerList.Add(DNSServer.Copy)
                     Count = Count + 1
                 Next
-                ' Adds one empty CDnsServer to DNSServerList for each value from the current Count
-                ' through 7, and none when Count is already above 7. Example: if Count is 6 here,
+                ' Adds one empty CDnsServer to DNSServerList for each value from the number of IPv4
+                ' servers through 7, and none when it is already above 7. Example: with 6 servers,
                 ' entries for 6 and 7 are added, two in all.
-                For Count = Count To 7
+                For Count = dnsIpv4Count To 7
                     DNSServer = New CDnsServer()
                     dns.DNSServerList.Add(DNSServer.Copy)
                 Next

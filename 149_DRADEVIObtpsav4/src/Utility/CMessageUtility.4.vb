@@ -283,11 +283,11 @@ Partial Public Class CMessageUtility
                         ' the position is past the end of that list.
                         wins.Index = isNullStr(xmlServerListNode.SelectNodes("//Server/Index/text()", nsmgr).Item(intLoop3))
                         wins.IpAddress = isNullStr(xmlServerListNode.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(intLoop3))
-                        ' Priority stays unset when no Priority text exists at this position.
+                        ' Priority stays unset when this Server has no Priority text.
                         ' Index and IpAddress, by contrast, are always passed to isNullStr,
                         ' possibly as Nothing.
-                        If Not xmlServerListNode.SelectNodes("//Server/Priority/text()", nsmgr).Item(intLoop3) Is Nothing Then
-                            wins.Priority = isNullStr(xmlServerListNode.SelectNodes("//Server/Priority/text()", nsmgr).Item(intLoop3))
+                        If Not xmlServerListNode.SelectSingleNode("Priority/text()", nsmgr) Is Nothing Then
+                            wins.Priority = isNullStr(xmlServerListNode.SelectSingleNode("Priority/text()", nsmgr))
                         End If
                         .WinsServerList.Add(wins.Copy())
                         intLoop3 += 1
@@ -670,31 +670,31 @@ Partial Public Class CMessageUtility
             ' V50 FaxDisplay exist
             xmlPanelData = xdMessage.SelectSingleNode("//Panel/FaxDisplay")
             If xmlPanelData IsNot Nothing Then
-                xmlFaxDisplayData = xdMessage.SelectSingleNode("//Panel/FaxDisplay/AddressType")
+                xmlFaxDisplayData = xdMessage.SelectSingleNode("//Panel/FaxDisplay/AddressType/text()")
                 If xmlFaxDisplayData IsNot Nothing Then
                     Panel.FaxDisplay.AddressType = xmlFaxDisplayData.Value
                 End If
-                xmlFaxDisplayData = xdMessage.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay")
+                xmlFaxDisplayData = xdMessage.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay/text()")
                 If xmlFaxDisplayData IsNot Nothing Then
                     Panel.FaxDisplay.AutoChangeReceiveDisplay = xmlFaxDisplayData.Value
                 End If
-                xmlFaxDisplayData = xdMessage.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay")
+                xmlFaxDisplayData = xdMessage.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay/text()")
                 If xmlFaxDisplayData IsNot Nothing Then
                     Panel.FaxDisplay.AutoChangeSendDisplay = xmlFaxDisplayData.Value
                 End If
-                xmlFaxDisplayData = xdMessage.SelectSingleNode("//Panel/FaxDisplay/Display")
+                xmlFaxDisplayData = xdMessage.SelectSingleNode("//Panel/FaxDisplay/Display/text()")
                 If xmlFaxDisplayData IsNot Nothing Then
                     Panel.FaxDisplay.Display = xmlFaxDisplayData.Value
                 End If
-                xmlFaxDisplayData = xdMessage.SelectSingleNode("//Panel/FaxDisplay/Page")
+                xmlFaxDisplayData = xdMessage.SelectSingleNode("//Panel/FaxDisplay/Page/text()")
                 If xmlFaxDisplayData IsNot Nothing Then
                     Panel.FaxDisplay.Page = xmlFaxDisplayData.Value
                 End If
-                xmlFaxDisplayData = xdMessage.SelectSingleNode("//Panel/FaxDisplay/SearchKey")
+                xmlFaxDisplayData = xdMessage.SelectSingleNode("//Panel/FaxDisplay/SearchKey/text()")
                 If xmlFaxDisplayData IsNot Nothing Then
                     Panel.FaxDisplay.SearchKey = xmlFaxDisplayData.Value
                 End If
-                xmlFaxDisplayData = xdMessage.SelectSingleNode("//Panel/FaxDisplay/WellUse")
+                xmlFaxDisplayData = xdMessage.SelectSingleNode("//Panel/FaxDisplay/WellUse/text()")
                 If xmlFaxDisplayData IsNot Nothing Then
                     Panel.FaxDisplay.WellUse = xmlFaxDisplayData.Value
                 End If
@@ -703,15 +703,15 @@ Partial Public Class CMessageUtility
             ' Panel.InitialMode exist
             xmlPanelData = xdMessage.SelectSingleNode("//Panel/InitialMode")
             If xmlPanelData IsNot Nothing Then
-                xmlPanelData = xdMessage.SelectSingleNode("//Panel/InitialMode/Copy")
+                xmlPanelData = xdMessage.SelectSingleNode("//Panel/InitialMode/Copy/text()")
                 If xmlPanelData IsNot Nothing Then
                     Panel.InitialMode.CopyInfo = xmlPanelData.Value
                 End If
-                xmlPanelData = xdMessage.SelectSingleNode("//Panel/InitialMode/Fax")
+                xmlPanelData = xdMessage.SelectSingleNode("//Panel/InitialMode/Fax/text()")
                 If xmlPanelData IsNot Nothing Then
                     Panel.InitialMode.Fax = xmlPanelData.Value
                 End If
-                xmlPanelData = xdMessage.SelectSingleNode("//Panel/InitialMode/Scan")
+                xmlPanelData = xdMessage.SelectSingleNode("//Panel/InitialMode/Scan/text()")
                 If xmlPanelData IsNot Nothing Then
                     Panel.InitialMode.Scan = xmlPanelData.Value
                 End If
@@ -720,15 +720,15 @@ Partial Public Class CMessageUtility
             ' Panel.NextJobReset exist
             xmlPanelData = xdMessage.SelectSingleNode("//Panel/NextJobReset")
             If xmlPanelData IsNot Nothing Then
-                xmlPanelData = xdMessage.SelectSingleNode("//Panel/NextJobReset/Direction")
+                xmlPanelData = xdMessage.SelectSingleNode("//Panel/NextJobReset/Direction/text()")
                 If xmlPanelData IsNot Nothing Then
                     Panel.NextJobReset.Direction = xmlPanelData.Value
                 End If
-                xmlPanelData = xdMessage.SelectSingleNode("//Panel/NextJobReset/Send")
+                xmlPanelData = xdMessage.SelectSingleNode("//Panel/NextJobReset/Send/text()")
                 If xmlPanelData IsNot Nothing Then
                     Panel.NextJobReset.Send = xmlPanelData.Value
                 End If
-                xmlPanelData = xdMessage.SelectSingleNode("//Panel/NextJobReset/Staple")
+                xmlPanelData = xdMessage.SelectSingleNode("//Panel/NextJobReset/Staple/text()")
                 If xmlPanelData IsNot Nothing Then
                     Panel.NextJobReset.Staple = xmlPanelData.Value
                 End If
@@ -737,23 +737,23 @@ Partial Public Class CMessageUtility
             ' Panel.ScanDisplay exist
             xmlPanelData = xdMessage.SelectSingleNode("//Panel/ScanDisplay")
             If xmlPanelData IsNot Nothing Then
-                xmlPanelData = xdMessage.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay")
+                xmlPanelData = xdMessage.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay/text()")
                 If xmlPanelData IsNot Nothing Then
                     Panel.ScanDisplay.AddressTypeDisplay = xmlPanelData.Value
                 End If
-                xmlPanelData = xdMessage.SelectSingleNode("//Panel/ScanDisplay/Display")
+                xmlPanelData = xdMessage.SelectSingleNode("//Panel/ScanDisplay/Display/text()")
                 If xmlPanelData IsNot Nothing Then
                     Panel.ScanDisplay.Display = xmlPanelData.Value
                 End If
-                xmlPanelData = xdMessage.SelectSingleNode("//Panel/ScanDisplay/Page")
+                xmlPanelData = xdMessage.SelectSingleNode("//Panel/ScanDisplay/Page/text()")
                 If xmlPanelData IsNot Nothing Then
                     Panel.ScanDisplay.Page = xmlPanelData.Value
                 End If
-                xmlPanelData = xdMessage.SelectSingleNode("//Panel/ScanDisplay/SearchKey")
+                xmlPanelData = xdMessage.SelectSingleNode("//Panel/ScanDisplay/SearchKey/text()")
                 If xmlPanelData IsNot Nothing Then
                     Panel.ScanDisplay.SearchKey = xmlPanelData.Value
                 End If
-                xmlPanelData = xdMessage.SelectSingleNode("//Panel/ScanDisplay/WellUse")
+                xmlPanelData = xdMessage.SelectSingleNode("//Panel/ScanDisplay/WellUse/text()")
                 If xmlPanelData IsNot Nothing Then
                     Panel.ScanDisplay.WellUse = xmlPanelData.Value
                 End If
@@ -762,15 +762,15 @@ Partial Public Class CMessageUtility
             ' Panel.SystemAutoReset exist
             xmlPanelData = xdMessage.SelectSingleNode("//Panel/SystemAutoReset")
             If xmlPanelData IsNot Nothing Then
-                xmlPanelData = xdMessage.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo")
+                xmlPanelData = xdMessage.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo/text()")
                 If xmlPanelData IsNot Nothing Then
                     Panel.SystemAutoReset.DefaultInfo = xmlPanelData.Value
                 End If
-                xmlPanelData = xdMessage.SelectSingleNode("//Panel/SystemAutoReset/Enable")
+                xmlPanelData = xdMessage.SelectSingleNode("//Panel/SystemAutoReset/Enable/text()")
                 If xmlPanelData IsNot Nothing Then
                     Panel.SystemAutoReset.Enable = xmlPanelData.Value
                 End If
-                xmlPanelData = xdMessage.SelectSingleNode("//Panel/SystemAutoReset/Time")
+                xmlPanelData = xdMessage.SelectSingleNode("//Panel/SystemAutoReset/Time/text()")
                 If xmlPanelData IsNot Nothing Then
                     Panel.SystemAutoReset.Time = xmlPanelData.Value
                 End If

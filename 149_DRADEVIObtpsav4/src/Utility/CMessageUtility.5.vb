@@ -330,22 +330,21 @@ Partial Public Class CMessageUtility
 
                 unit = New CGroupAffiliationApp
 
-                ' This tests only that the i-th element exists. An element that is present but
-                ' empty has no text node, so the text() list below is shorter than the element
-                ' list. Later items then read a neighbour's value or throw.
-                nPNode = nNode.SelectNodes("//GroupAffiliationApp/AppId", xmlNameManager).Item(i)
+                ' Each child is read from this GroupAffiliationApp; a missing or empty one leaves the
+                ' field at the value it got from New.
+                nPNode = nNode.SelectSingleNode("AppId/text()", xmlNameManager)
                 If nPNode IsNot Nothing Then
-                    unit.AppId = nNode.SelectNodes("//GroupAffiliationApp/AppId/text()", xmlNameManager).Item(i).Value
+                    unit.AppId = nNode.SelectSingleNode("AppId/text()", xmlNameManager).Value
                 End If
 
-                nPNode = nNode.SelectNodes("//GroupAffiliationApp/AppName", xmlNameManager).Item(i)
+                nPNode = nNode.SelectSingleNode("AppName/text()", xmlNameManager)
                 If nPNode IsNot Nothing Then
-                    unit.AppName = nNode.SelectNodes("//GroupAffiliationApp/AppName/text()", xmlNameManager).Item(i).Value
+                    unit.AppName = nNode.SelectSingleNode("AppName/text()", xmlNameManager).Value
                 End If
 
-                nPNode = nNode.SelectNodes("//GroupAffiliationApp/AppGroupIndex", xmlNameManager).Item(i)
+                nPNode = nNode.SelectSingleNode("AppGroupIndex/text()", xmlNameManager)
                 If nPNode IsNot Nothing Then
-                    unit.AppGroupIndex = nNode.SelectNodes("//GroupAffiliationApp/AppGroupIndex/text()", xmlNameManager).Item(i).Value
+                    unit.AppGroupIndex = nNode.SelectSingleNode("AppGroupIndex/text()", xmlNameManager).Value
                 End If
 
                 GroupAffiliationAppList.Add(unit)
@@ -603,52 +602,52 @@ Partial Public Class CMessageUtility
                 SystemPermanentSetting.ComDateTime.Year = nPNode.Value
             End If
 
-            nPNode = soapXmlDoc.SelectSingleNode("//DateTime/Time/Month")
+            nPNode = soapXmlDoc.SelectSingleNode("//DateTime/Time/Month/text()")
             If nPNode IsNot Nothing Then
                 SystemPermanentSetting.ComDateTime.Month = nPNode.Value
             End If
 
-            nPNode = soapXmlDoc.SelectSingleNode("//DateTime/Time/Day")
+            nPNode = soapXmlDoc.SelectSingleNode("//DateTime/Time/Day/text()")
             If nPNode IsNot Nothing Then
                 SystemPermanentSetting.ComDateTime.Day = nPNode.Value
             End If
 
-            nPNode = soapXmlDoc.SelectSingleNode("//DateTime/Time/Hour")
+            nPNode = soapXmlDoc.SelectSingleNode("//DateTime/Time/Hour/text()")
             If nPNode IsNot Nothing Then
                 SystemPermanentSetting.ComDateTime.Hour = nPNode.Value
             End If
 
-            nPNode = soapXmlDoc.SelectSingleNode("//DateTime/Time/Minute")
+            nPNode = soapXmlDoc.SelectSingleNode("//DateTime/Time/Minute/text()")
             If nPNode IsNot Nothing Then
                 SystemPermanentSetting.ComDateTime.Minute = nPNode.Value
             End If
 
-            nPNode = soapXmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Enable")
+            nPNode = soapXmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Enable/text()")
             If nPNode IsNot Nothing Then
                 SystemPermanentSetting.ComDateTime.TimeZone2.Enable = nPNode.Value
             End If
 
-            nPNode = soapXmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection")
+            nPNode = soapXmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection/text()")
             If nPNode IsNot Nothing Then
                 SystemPermanentSetting.ComDateTime.TimeZone2.GmtDirection = nPNode.Value
             End If
 
-            nPNode = soapXmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Hour")
+            nPNode = soapXmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Hour/text()")
             If nPNode IsNot Nothing Then
                 SystemPermanentSetting.ComDateTime.TimeZone2.Hour = nPNode.Value
             End If
 
-            nPNode = soapXmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Minute")
+            nPNode = soapXmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Minute/text()")
             If nPNode IsNot Nothing Then
                 SystemPermanentSetting.ComDateTime.TimeZone2.Minute = nPNode.Value
             End If
 
-            nPNode = soapXmlDoc.SelectSingleNode("//DateTime/SummerTime/Enable")
+            nPNode = soapXmlDoc.SelectSingleNode("//DateTime/SummerTime/Enable/text()")
             If nPNode IsNot Nothing Then
                 SystemPermanentSetting.SummerTime.Enable = nPNode.Value
             End If
 
-            nPNode = soapXmlDoc.SelectSingleNode("//DateTime/SummerTime/Value")
+            nPNode = soapXmlDoc.SelectSingleNode("//DateTime/SummerTime/Value/text()")
             If nPNode IsNot Nothing Then
                 SystemPermanentSetting.SummerTime.Value = nPNode.Value
             End If
@@ -725,8 +724,8 @@ Partial Public Class CMessageUtility
 
             For Each nPnode1 As Xml.XmlNode In nList
                 unitCProtectCopyProgram = New CProtectCopyProgram
-                unitCProtectCopyProgram.KeyNo = nPnode1.SelectSingleNode("//ProtectCopyProgram/KeyNo/text()", xmlNameManager).Value
-                unitCProtectCopyProgram.Lock = nPnode1.SelectSingleNode("//ProtectCopyProgram/Lock/text()", xmlNameManager).Value
+                unitCProtectCopyProgram.KeyNo = nPnode1.SelectSingleNode("KeyNo/text()", xmlNameManager).Value
+                unitCProtectCopyProgram.Lock = nPnode1.SelectSingleNode("Lock/text()", xmlNameManager).Value
                 OperationLevel.ProtectCopyProgramList.Add(unitCProtectCopyProgram)
             Next
 

@@ -533,7 +533,7 @@ Namespace Utility
             Try
 
                 Dim index As Integer = 0
-                xmlNodeList = xmlDoc.SelectNodes("//OutputTrayStatusList/FeedTrayStatus")
+                xmlNodeList = xmlDoc.SelectNodes("//FeedTrayStatusList/FeedTrayStatus")
                 ' The caller's list is replaced by a new one before reading. On failure the caller
                 ' gets that new, partly filled list, not the one passed in.
                 FeedTrayStatusList = Nothing
@@ -592,7 +592,7 @@ Namespace Utility
             Try
 
                 Dim index As Integer = 0
-                xmlNodeList = xmlDoc.SelectNodes("//Toner/TonerStatusList/OutputTrayStatus")
+                xmlNodeList = xmlDoc.SelectNodes("//OutputTrayStatusList/OutputTrayStatus")
                 ' As with the feed tray list, the caller's list is replaced before reading and may
                 ' come back partly filled on failure.
                 OutputTrayStatusList = Nothing

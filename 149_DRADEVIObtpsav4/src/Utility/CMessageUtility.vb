@@ -525,10 +525,6 @@ Namespace Utility
 
             xnode = xmlDoc.SelectSingleNode("//ScanConfiguration")
             If xnode IsNot Nothing Then
-                ' When ScanConfiguration is present the method returns from inside this block. A
-                ' reply holding both ScanConfiguration and SendConfiguration therefore never
-                ' updates SendConfiguration, and reordering these blocks changes which sections
-                ' are applied.
                 SendJobInf.ScanConfiguration.SetDefault()
                 ser = New System.Xml.Serialization.XmlSerializer(GetType(DataObjectV53.Device.Address.Parameter.CScanConfiguration))
                 transRes = ser.Deserialize(New IO.StringReader(xnode.OuterXml))
@@ -543,7 +539,6 @@ Namespace Utility
                     SendJobInf.ScanConfiguration.IsNegPosReverse = False
                     SendJobInf.ScanConfiguration.IsNoImageAreaErase = False
                     '2015/06/05 add End.(DSのモノクロスキャンにネガポジ反転と原稿画像部分強調解除機能追加対応)
-                    Return True
                 Else
                     Return False
                 End If
@@ -713,12 +708,9 @@ Namespace Utility
                         Dim target As DataObjectV53.Device.UserAuth.Parameter.CAuthCounter = userLst.Item(hnStack).AuthCounter
 
                         '' TotalCounterの取得
-                        xnStack = xmlDoc.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterList")
-                        ' The existence check looks at the whole document, not at this
-                        ' AuthCounter. When any AuthCounter has a TotalCounterList, the list is
-                        ' then picked by position cnt. So every AuthCounter up to this one needs
-                        ' its own TotalCounterList, or Item(cnt) is Nothing and the For Each
-                        ' throws.
+                        xnStack = xmlNode.SelectSingleNode("TotalCounterList")
+                        ' The existence check looks at this AuthCounter only. When it has a
+                        ' TotalCounterList, the list is read from it.
                         If Not xnStack Is Nothing Then
                             '' nodeを一端null
                             target.TotalCounterList = Nothing
@@ -727,7 +719,7 @@ Namespace Utility
                             target.TotalCounterList = New DataObjectV53.Device.UserAuth.Parameter.CTypeCounterCollection
 
                             '' Type数分ループ
-                            nlStack2 = xmlDoc.SelectNodes("//AuthCounterList/AuthCounter/TotalCounterList").Item(cnt)
+                            nlStack2 = xnStack
                             cnt_2 = 0
                             ' Child nodes without a Type element are skipped. A child with Type
                             ' but no Count throws, and the whole call returns 0.
@@ -747,9 +739,8 @@ Namespace Utility
                         End If
 
                         '' CopyCounterの取得
-                        xnStack = xmlDoc.SelectSingleNode("//AuthCounterList/AuthCounter/CopyCounterList")
-                        ' The same positional rule as TotalCounterList applies: the list picked by
-                        ' index cnt must belong to this AuthCounter.
+                        xnStack = xmlNode.SelectSingleNode("CopyCounterList")
+                        ' The same rule as TotalCounterList applies: the list is this AuthCounter's own.
                         If Not xnStack Is Nothing Then
                             '' nodeを一端null
                             target.CopyCounterList = Nothing
@@ -758,7 +749,7 @@ Namespace Utility
                             target.CopyCounterList = New DataObjectV53.Device.UserAuth.Parameter.CTypeCounterCollection
 
                             '' Type数分ループ
-                            nlStack2 = xmlDoc.SelectNodes("//AuthCounterList/AuthCounter/CopyCounterList").Item(cnt)
+                            nlStack2 = xnStack
                             cnt_2 = 0
                             For Each xmlStack2 As XmlNode In nlStack2
                                 '' xmlメッセージにTypeの値が存在しない場合
@@ -776,9 +767,8 @@ Namespace Utility
                         End If
 
                         '' PrintCounterの取得
-                        xnStack = xmlDoc.SelectSingleNode("//AuthCounterList/AuthCounter/PrintCounterList")
-                        ' The same positional rule applies: every AuthCounter up to this one needs
-                        ' a PrintCounterList once any AuthCounter has one.
+                        xnStack = xmlNode.SelectSingleNode("PrintCounterList")
+                        ' The same rule applies to PrintCounterList.
                         If Not xnStack Is Nothing Then
                             '' nodeを一端null
                             target.PrintCounterList = Nothing
@@ -787,7 +777,7 @@ Namespace Utility
                             target.PrintCounterList = New DataObjectV53.Device.UserAuth.Parameter.CTypeCounterCollection
 
                             '' Type数分ループ
-                            nlStack2 = xmlDoc.SelectNodes("//AuthCounterList/AuthCounter/PrintCounterList").Item(cnt)
+                            nlStack2 = xnStack
                             cnt_2 = 0
                             For Each xmlStack2 As XmlNode In nlStack2
                                 '' xmlメッセージにTypeの値が存在しない場合
@@ -805,8 +795,8 @@ Namespace Utility
                         End If
 
                         '' ScanFaxCounterの取得
-                        xnStack = xmlDoc.SelectSingleNode("//AuthCounterList/AuthCounter/ScanFaxCounterList")
-                        ' The same positional rule applies to ScanFaxCounterList.
+                        xnStack = xmlNode.SelectSingleNode("ScanFaxCounterList")
+                        ' The same rule applies to ScanFaxCounterList.
                         If Not xnStack Is Nothing Then
                             '' nodeを一端null
                             target.ScanFaxCounterList = Nothing
@@ -815,7 +805,7 @@ Namespace Utility
                             target.ScanFaxCounterList = New DataObjectV53.Device.UserAuth.Parameter.CTypeCounterCollection
 
                             '' Type数分ループ
-                            nlStack2 = xmlDoc.SelectNodes("//AuthCounterList/AuthCounter/ScanFaxCounterList").Item(cnt)
+                            nlStack2 = xnStack
                             cnt_2 = 0
                             For Each xmlStack2 As XmlNode In nlStack2
                                 '' xmlメッセージにTypeの値が存在しない場合
