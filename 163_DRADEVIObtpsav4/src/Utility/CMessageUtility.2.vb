@@ -51,17 +51,14 @@ Partial Public Class CMessageUtility
                     Dim ATotalCounterType As DataObjectV71.Device.UserAuth.Parameter.CTypeCounter
                     Dim AuthCounter As DataObjectV71.Device.UserAuth.Parameter.CAuthCounter = userLst.Item(nClock).AuthCounter
 
-                    ' This test passes if any AuthCounter has the list, but the list read is the
-                    ' cntTmp-th one in the document. An AuthCounter without it shifts later
-                    ' indices. Once Item runs past the end it returns Nothing, ChildNodes throws,
-                    ' and the whole call returns 0.
-                    Node = Doc.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterList")
+                    ' This test passes if this AuthCounter has the list, and the list read is its own.
+                    Node = Subnd.SelectSingleNode("TotalCounterList")
                     If Not Node Is Nothing Then
                         ' The existing list is discarded and rebuilt, so counter types absent from
                         ' this message are dropped rather than kept.
                         AuthCounter.TotalCounterList = Nothing
                         AuthCounter.TotalCounterList = New DataObjectV71.Device.UserAuth.Parameter.CTypeCounterCollection()
-                        SubNode = Doc.SelectNodes("//AuthCounterList/AuthCounter/TotalCounterList").Item(cntTmp)
+                        SubNode = Node
                         Dim cntTmp2 As Integer = 0
 
                         For Each Subnode2 As XmlNode In SubNode.ChildNodes
@@ -79,11 +76,11 @@ Partial Public Class CMessageUtility
                         Next
                     End If
 
-                    Node = Doc.SelectSingleNode("//AuthCounterList/AuthCounter/CopyCounterList")
+                    Node = Subnd.SelectSingleNode("CopyCounterList")
                     If Not Node Is Nothing Then
                         AuthCounter.CopyCounterList = Nothing
                         AuthCounter.CopyCounterList = New DataObjectV71.Device.UserAuth.Parameter.CTypeCounterCollection()
-                        SubNode = Doc.SelectNodes("//AuthCounterList/AuthCounter/CopyCounterList").Item(cntTmp)
+                        SubNode = Node
                         Dim cntTmp2 As Integer = 0
 
                         For Each Subnode2 As XmlNode In SubNode.ChildNodes
@@ -98,11 +95,11 @@ Partial Public Class CMessageUtility
                         Next
                     End If
 
-                    Node = Doc.SelectSingleNode("//AuthCounterList/AuthCounter/PrintCounterList")
+                    Node = Subnd.SelectSingleNode("PrintCounterList")
                     If Not Node Is Nothing Then
                         AuthCounter.PrintCounterList = Nothing
                         AuthCounter.PrintCounterList = New DataObjectV71.Device.UserAuth.Parameter.CTypeCounterCollection()
-                        SubNode = Doc.SelectNodes("//AuthCounterList/AuthCounter/PrintCounterList").Item(cntTmp)
+                        SubNode = Node
                         Dim cntTmp2 As Integer = 0
 
                         For Each Subnode2 As XmlNode In SubNode.ChildNodes
@@ -117,11 +114,11 @@ Partial Public Class CMessageUtility
                         Next
                     End If
 
-                    Node = Doc.SelectSingleNode("//AuthCounterList/AuthCounter/ScanFaxCounterList")
+                    Node = Subnd.SelectSingleNode("ScanFaxCounterList")
                     If Not Node Is Nothing Then
                         AuthCounter.ScanFaxCounterList = Nothing
                         AuthCounter.ScanFaxCounterList = New DataObjectV71.Device.UserAuth.Parameter.CTypeCounterCollection()
-                        SubNode = Doc.SelectNodes("//AuthCounterList/AuthCounter/ScanFaxCounterList").Item(cntTmp)
+                        SubNode = Node
                         Dim cntTmp2 As Integer = 0
 
                         For Each Subnode2 As XmlNode In SubNode.ChildNodes
@@ -136,24 +133,24 @@ Partial Public Class CMessageUtility
                         Next
                     End If
 
-                    Node = Doc.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/Nin1TotalRate")
+                    Node = Subnd.SelectSingleNode("TotalCounterData/Nin1TotalRate")
                     If Not Node Is Nothing Then
                         ' TotalCounterData must already exist on AuthCounter; it is written into,
                         ' never created here.
-                        AuthCounter.TotalCounterData.Nin1TotalRate = Node.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/Nin1TotalRate").InnerText
+                        AuthCounter.TotalCounterData.Nin1TotalRate = Node.InnerText
                     End If
 
-                    Node = Doc.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/DuplexTotalRate")
+                    Node = Subnd.SelectSingleNode("TotalCounterData/DuplexTotalRate")
                     If Not Node Is Nothing Then
-                        AuthCounter.TotalCounterData.DuplexTotalRate = Node.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/DuplexTotalRate").InnerText
+                        AuthCounter.TotalCounterData.DuplexTotalRate = Node.InnerText
                     End If
 
 
-                    Node = Doc.SelectSingleNode("//AuthCounterList/AuthCounter/OtherCounterList")
+                    Node = Subnd.SelectSingleNode("OtherCounterList")
                     If Not Node Is Nothing Then
                         AuthCounter.OtherCounterList = Nothing
                         AuthCounter.OtherCounterList = New DataObjectV71.Device.UserAuth.Parameter.CTypeCounterCollection()
-                        SubNode = Doc.SelectNodes("//AuthCounterList/AuthCounter/OtherCounterList").Item(cntTmp)
+                        SubNode = Node
                         Dim cntTmp2 As Integer = 0
 
                         For Each Subnode2 As XmlNode In SubNode.ChildNodes
@@ -219,11 +216,11 @@ Partial Public Class CMessageUtility
 
                     ' The same alignment rule applies: each TrackCounter is expected to carry one
                     ' of each list, or later indices shift.
-                    Node = Doc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterList")
+                    Node = Subnd.SelectSingleNode("TotalCounterList")
                     If Not Node Is Nothing Then
                         TrackCounter.TotalCounterList = Nothing
                         TrackCounter.TotalCounterList = New DataObjectV71.Device.UserAuth.Parameter.CTypeCounterCollection()
-                        SubNode = Doc.SelectNodes("//TrackCounterList/TrackCounter/TotalCounterList").Item(cntTmp)
+                        SubNode = Node
                         Dim cntTmp2 As Integer = 0
 
                         For Each Subnode2 As XmlNode In SubNode.ChildNodes
@@ -238,11 +235,11 @@ Partial Public Class CMessageUtility
                         Next
                     End If
 
-                    Node = Doc.SelectSingleNode("//TrackCounterList/TrackCounter/CopyCounterList")
+                    Node = Subnd.SelectSingleNode("CopyCounterList")
                     If Not Node Is Nothing Then
                         TrackCounter.CopyCounterList = Nothing
                         TrackCounter.CopyCounterList = New DataObjectV71.Device.UserAuth.Parameter.CTypeCounterCollection()
-                        SubNode = Doc.SelectNodes("//TrackCounterList/TrackCounter/CopyCounterList").Item(cntTmp)
+                        SubNode = Node
                         Dim cntTmp2 As Integer = 0
 
                         For Each Subnode2 As XmlNode In SubNode.ChildNodes
@@ -257,11 +254,11 @@ Partial Public Class CMessageUtility
                         Next
                     End If
 
-                    Node = Doc.SelectSingleNode("//TrackCounterList/TrackCounter/PrintCounterList")
+                    Node = Subnd.SelectSingleNode("PrintCounterList")
                     If Not Node Is Nothing Then
                         TrackCounter.PrintCounterList = Nothing
                         TrackCounter.PrintCounterList = New DataObjectV71.Device.UserAuth.Parameter.CTypeCounterCollection()
-                        SubNode = Doc.SelectNodes("//TrackCounterList/TrackCounter/PrintCounterList").Item(cntTmp)
+                        SubNode = Node
                         Dim cntTmp2 As Integer = 0
 
                         For Each Subnode2 As XmlNode In SubNode.ChildNodes
@@ -276,11 +273,11 @@ Partial Public Class CMessageUtility
                         Next
                     End If
 
-                    Node = Doc.SelectSingleNode("//TrackCounterList/TrackCounter/ScanFaxCounterList")
+                    Node = Subnd.SelectSingleNode("ScanFaxCounterList")
                     If Not Node Is Nothing Then
                         TrackCounter.ScanFaxCounterList = Nothing
                         TrackCounter.ScanFaxCounterList = New DataObjectV71.Device.UserAuth.Parameter.CTypeCounterCollection()
-                        SubNode = Doc.SelectNodes("//TrackCounterList/TrackCounter/ScanFaxCounterList").Item(cntTmp)
+                        SubNode = Node
                         Dim cntTmp2 As Integer = 0
 
                         For Each Subnode2 As XmlNode In SubNode.ChildNodes
@@ -295,25 +292,25 @@ Partial Public Class CMessageUtility
                         Next
                     End If
 
-                    Node = Doc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/Nin1TotalRate")
+                    Node = Subnd.SelectSingleNode("TotalCounterData/Nin1TotalRate")
                     If Not Node Is Nothing Then
                         ' TotalCounterData must already exist on TrackCounter; it is not created
                         ' here.
-                        TrackCounter.TotalCounterData.Nin1TotalRate = Node.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/Nin1TotalRate").InnerText
+                        TrackCounter.TotalCounterData.Nin1TotalRate = Node.InnerText
                     End If
 
-                    Node = Doc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/DuplexTotalRate")
+                    Node = Subnd.SelectSingleNode("TotalCounterData/DuplexTotalRate")
                     If Not Node Is Nothing Then
-                        TrackCounter.TotalCounterData.DuplexTotalRate = Node.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/DuplexTotalRate").InnerText
+                        TrackCounter.TotalCounterData.DuplexTotalRate = Node.InnerText
                     End If
 
                     ' Tracks keep their extra counters under OtherTrackCounterList, not
                     ' OtherCounterList.
-                    Node = Doc.SelectSingleNode("//TrackCounterList/TrackCounter/OtherTrackCounterList")
+                    Node = Subnd.SelectSingleNode("OtherTrackCounterList")
                     If Not Node Is Nothing Then
                         TrackCounter.OtherTrackCounterList = Nothing
                         TrackCounter.OtherTrackCounterList = New DataObjectV71.Device.UserAuth.Parameter.CTypeCounterCollection()
-                        SubNode = Doc.SelectNodes("//TrackCounterList/TrackCounter/OtherTrackCounterList").Item(cntTmp)
+                        SubNode = Node
                         Dim cntTmp2 As Integer = 0
 
                         For Each Subnode2 As XmlNode In SubNode.ChildNodes

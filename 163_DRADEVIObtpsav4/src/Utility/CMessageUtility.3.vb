@@ -40,62 +40,61 @@ Namespace Utility
             ' assigned, so False can also mean WebDav was partly updated.
             Try
                 Dim nodeWebDavSetting As XmlNode
-                ' Every path in this method starts with //. Each lookup therefore takes the first
-                ' matching element anywhere in the message, not only one inside WebDavSetting.
+                ' Each lookup in this method is made under WebDavSetting only.
                 nodeWebDavSetting = document.SelectSingleNode("//WebDavSetting")
                 If nodeWebDavSetting Is Nothing Then
                     Return False
                 End If
 
                 '#26132 [AIO][Android][INPUT VALIDATION][CODE_EX]Exception occurs, if SDK receives invalid parameter. 20140317 Start
-                DeviceNetworkSetting.WebDav.Enable = (document.SelectSingleNode("//Enable/text()")).Value
+                DeviceNetworkSetting.WebDav.Enable = (nodeWebDavSetting.SelectSingleNode(".//Enable/text()")).Value
                 ' These three are assigned on every call. When an element is missing, isNullStr
                 ' receives Nothing and its result replaces the old value.
-                DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(document.SelectSingleNode("//CertificationCharSet/text()"))
-                DeviceNetworkSetting.WebDav.HTTPVersionSetting = isNullStr(document.SelectSingleNode("//HTTPVersionSetting/text()"))
-                DeviceNetworkSetting.WebDav.TimeOut = isNullStr(document.SelectSingleNode("//TimeOut/text()"))
+                DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(nodeWebDavSetting.SelectSingleNode(".//CertificationCharSet/text()"))
+                DeviceNetworkSetting.WebDav.HTTPVersionSetting = isNullStr(nodeWebDavSetting.SelectSingleNode(".//HTTPVersionSetting/text()"))
+                DeviceNetworkSetting.WebDav.TimeOut = isNullStr(nodeWebDavSetting.SelectSingleNode(".//TimeOut/text()"))
                 ' The test is on the text node, so an absent Password element and an empty one
                 ' both leave the stored password unchanged. PasswordEnable below follows the same
                 ' rule.
-                If (document.SelectSingleNode("//Proxy/Password/text()") IsNot Nothing) Then
-                    DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(document.SelectSingleNode("//Proxy/Password/text()"))
+                If (nodeWebDavSetting.SelectSingleNode(".//Proxy/Password/text()") IsNot Nothing) Then
+                    DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(nodeWebDavSetting.SelectSingleNode(".//Proxy/Password/text()"))
                 End If
-                If (document.SelectSingleNode("//Proxy/PasswordEnable/text()") IsNot Nothing) Then
-                    DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(document.SelectSingleNode("//Proxy/PasswordEnable/text()"))
+                If (nodeWebDavSetting.SelectSingleNode(".//Proxy/PasswordEnable/text()") IsNot Nothing) Then
+                    DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(nodeWebDavSetting.SelectSingleNode(".//Proxy/PasswordEnable/text()"))
                 End If
                 ' From here on the test is on the element itself. An empty element such as
                 ' <PortNo/> still reaches the assignment, and isNullStr then receives Nothing.
-                If (document.SelectSingleNode("//Proxy/PortNo") IsNot Nothing) Then
-                    DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(document.SelectSingleNode("//Proxy/PortNo/text()"))
+                If (nodeWebDavSetting.SelectSingleNode(".//Proxy/PortNo") IsNot Nothing) Then
+                    DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(nodeWebDavSetting.SelectSingleNode(".//Proxy/PortNo/text()"))
                 End If
-                If (document.SelectSingleNode("//Proxy/ServerAddress") IsNot Nothing) Then
-                    DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(document.SelectSingleNode("//Proxy/ServerAddress/text()"))
+                If (nodeWebDavSetting.SelectSingleNode(".//Proxy/ServerAddress") IsNot Nothing) Then
+                    DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(nodeWebDavSetting.SelectSingleNode(".//Proxy/ServerAddress/text()"))
                 End If
-                If (document.SelectSingleNode("//Proxy/UserName") IsNot Nothing) Then
-                    DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(document.SelectSingleNode("//Proxy/UserName/text()"))
+                If (nodeWebDavSetting.SelectSingleNode(".//Proxy/UserName") IsNot Nothing) Then
+                    DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(nodeWebDavSetting.SelectSingleNode(".//Proxy/UserName/text()"))
                 End If
-                If (document.SelectSingleNode("//ChunkSend") IsNot Nothing) Then
-                    DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(document.SelectSingleNode("//ChunkSend/text()"))
+                If (nodeWebDavSetting.SelectSingleNode(".//ChunkSend") IsNot Nothing) Then
+                    DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(nodeWebDavSetting.SelectSingleNode(".//ChunkSend/text()"))
                 End If
                 ' Each VerificationStrength field is tested on its own, so a message may update
                 ' any subset of them.
-                If (document.SelectSingleNode("//VerificationStrength/ExpirationDate") IsNot Nothing) Then
+                If (nodeWebDavSetting.SelectSingleNode(".//VerificationStrength/ExpirationDate") IsNot Nothing) Then
                     DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = _
-                        isNullStr(document.SelectSingleNode("//VerificationStrength/ExpirationDate/text()"))
+                        isNullStr(nodeWebDavSetting.SelectSingleNode(".//VerificationStrength/ExpirationDate/text()"))
                 End If
-                If (document.SelectSingleNode("//VerificationStrength/CN") IsNot Nothing) Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(document.SelectSingleNode("//VerificationStrength/CN/text()"))
+                If (nodeWebDavSetting.SelectSingleNode(".//VerificationStrength/CN") IsNot Nothing) Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(nodeWebDavSetting.SelectSingleNode(".//VerificationStrength/CN/text()"))
                 End If
-                If (document.SelectSingleNode("//VerificationStrength/KeyDirections") IsNot Nothing) Then
+                If (nodeWebDavSetting.SelectSingleNode(".//VerificationStrength/KeyDirections") IsNot Nothing) Then
                     DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = _
-                        isNullStr(document.SelectSingleNode("//VerificationStrength/KeyDirections/text()"))
+                        isNullStr(nodeWebDavSetting.SelectSingleNode(".//VerificationStrength/KeyDirections/text()"))
                 End If
-                If (document.SelectSingleNode("//VerificationStrength/Chain") IsNot Nothing) Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(document.SelectSingleNode("//VerificationStrength/Chain/text()"))
+                If (nodeWebDavSetting.SelectSingleNode(".//VerificationStrength/Chain") IsNot Nothing) Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(nodeWebDavSetting.SelectSingleNode(".//VerificationStrength/Chain/text()"))
                 End If
-                If (document.SelectSingleNode("//VerificationStrength/LapseConfirmation") IsNot Nothing) Then
+                If (nodeWebDavSetting.SelectSingleNode(".//VerificationStrength/LapseConfirmation") IsNot Nothing) Then
                     DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = _
-                        isNullStr(document.SelectSingleNode("//VerificationStrength/LapseConfirmation/text()"))
+                        isNullStr(nodeWebDavSetting.SelectSingleNode(".//VerificationStrength/LapseConfirmation/text()"))
                 End If
 
                 '#26132 [AIO][Android][INPUT VALIDATION][CODE_EX]Exception occurs, if SDK receives invalid parameter. 20140317 End

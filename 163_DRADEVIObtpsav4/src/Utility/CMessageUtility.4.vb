@@ -94,12 +94,13 @@ Partial Public Class CMessageUtility
                     ' server.
                     dnsServer.Index = CMessageUtility.isNullStr(dnsServerNodes.SelectNodes("//Server/Index/text()", nsmgr).Item(i))
                     dnsServer.IpAddress = CMessageUtility.isNullStr(dnsServerNodes.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(i))
-                    If Not (dnsServerNodes.SelectNodes("//Server/Priority/text()", nsmgr).Item(i) Is Nothing) Then
-                        dnsServer.Priority = CMessageUtility.isNullStr(dnsServerNodes.SelectNodes("//Server/Priority/text()", nsmgr).Item(i))
+                    If Not (dnsServerNodes.SelectSingleNode("Priority/text()", nsmgr) Is Nothing) Then
+                        dnsServer.Priority = CMessageUtility.isNullStr(dnsServerNodes.SelectSingleNode("Priority/text()", nsmgr))
                     End If
                     DNS.DNSServerList.Add(dnsServer.Copy)
                     i = i + 1
                 Next
+                Dim dnsIpv4Count As Integer = i
                 '7.1ではDNSを8個扱う
 
                 'DnsIPv6ServerList
@@ -118,7 +119,7 @@ Partial Public Class CMessageUtility
 
                 'DnsServerList8までは上で追加している
                 i = i
-                For i = i To 7
+                For i = dnsIpv4Count To 7
                     dnsServer = New DRADEVIO.bt.psa.v4.DataObjectV71.Device.AdminSetting.Network.Parameter.CDnsServer
                     DNS.DNSServerList.Add(dnsServer.Copy)
                 Next
@@ -410,8 +411,8 @@ Partial Public Class CMessageUtility
                     'Index
                     winsServer.Index = CMessageUtility.isNullStr(winsServerNodes.SelectNodes("//Server/Index/text()", nsmgr).Item(i))
                     winsServer.IpAddress = CMessageUtility.isNullStr(winsServerNodes.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(i))
-                    If Not (winsServerNodes.SelectNodes("//Server/Priority/text()", nsmgr).Item(i) Is Nothing) Then
-                        winsServer.Priority = CMessageUtility.isNullStr(winsServerNodes.SelectNodes("//Server/Priority/text()", nsmgr).Item(i))
+                    If Not (winsServerNodes.SelectSingleNode("Priority/text()", nsmgr) Is Nothing) Then
+                        winsServer.Priority = CMessageUtility.isNullStr(winsServerNodes.SelectSingleNode("Priority/text()", nsmgr))
                     End If
                     Wins.WinsServerList.Add(winsServer.Copy)
                     i = i + 1

@@ -102,37 +102,37 @@ Partial Public Class CMessageUtility
 
             node = document.SelectSingleNode("//Panel/FaxDisplay")
             If node IsNot Nothing Then
-                node = document.SelectSingleNode("//Panel/FaxDisplay/AddressType")
+                node = document.SelectSingleNode("//Panel/FaxDisplay/AddressType/text()")
                 If node IsNot Nothing Then
                     Panel.FaxDisplay.AddressType = node.Value
                 End If
 
-                node = document.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay")
+                node = document.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay/text()")
                 If node IsNot Nothing Then
                     Panel.FaxDisplay.AutoChangeReceiveDisplay = node.Value
                 End If
 
-                node = document.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay")
+                node = document.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay/text()")
                 If node IsNot Nothing Then
                     Panel.FaxDisplay.AutoChangeSendDisplay = node.Value
                 End If
 
-                node = document.SelectSingleNode("//Panel/FaxDisplay/Display")
+                node = document.SelectSingleNode("//Panel/FaxDisplay/Display/text()")
                 If node IsNot Nothing Then
                     Panel.FaxDisplay.Display = node.Value
                 End If
 
-                node = document.SelectSingleNode("//Panel/FaxDisplay/Page")
+                node = document.SelectSingleNode("//Panel/FaxDisplay/Page/text()")
                 If node IsNot Nothing Then
                     Panel.FaxDisplay.Page = node.Value
                 End If
 
-                node = document.SelectSingleNode("//Panel/FaxDisplay/SearchKey")
+                node = document.SelectSingleNode("//Panel/FaxDisplay/SearchKey/text()")
                 If node IsNot Nothing Then
                     Panel.FaxDisplay.SearchKey = node.Value
                 End If
 
-                node = document.SelectSingleNode("//Panel/FaxDisplay/WellUse")
+                node = document.SelectSingleNode("//Panel/FaxDisplay/WellUse/text()")
                 If node IsNot Nothing Then
                     Panel.FaxDisplay.WellUse = node.Value
                 End If
@@ -140,17 +140,17 @@ Partial Public Class CMessageUtility
 
             node = document.SelectSingleNode("//Panel/InitialMode")
             If node IsNot Nothing Then
-                node = document.SelectSingleNode("//Panel/InitialMode/Copy")
+                node = document.SelectSingleNode("//Panel/InitialMode/Copy/text()")
                 If node IsNot Nothing Then
                     Panel.InitialMode.CopyInfo = node.Value
                 End If
 
-                node = document.SelectSingleNode("//Panel/InitialMode/Fax")
+                node = document.SelectSingleNode("//Panel/InitialMode/Fax/text()")
                 If node IsNot Nothing Then
                     Panel.InitialMode.Fax = node.Value
                 End If
 
-                node = document.SelectSingleNode("//Panel/InitialMode/Scan")
+                node = document.SelectSingleNode("//Panel/InitialMode/Scan/text()")
                 If node IsNot Nothing Then
                     Panel.InitialMode.Scan = node.Value
                 End If
@@ -158,17 +158,17 @@ Partial Public Class CMessageUtility
 
             node = document.SelectSingleNode("//Panel/NextJobReset")
             If node IsNot Nothing Then
-                node = document.SelectSingleNode("//Panel/NextJobReset/Direction")
+                node = document.SelectSingleNode("//Panel/NextJobReset/Direction/text()")
                 If node IsNot Nothing Then
                     Panel.NextJobReset.Direction = node.Value
                 End If
 
-                node = document.SelectSingleNode("//Panel/NextJobReset/Send")
+                node = document.SelectSingleNode("//Panel/NextJobReset/Send/text()")
                 If node IsNot Nothing Then
                     Panel.NextJobReset.Send = node.Value
                 End If
 
-                node = document.SelectSingleNode("//Panel/NextJobReset/Staple")
+                node = document.SelectSingleNode("//Panel/NextJobReset/Staple/text()")
                 If node IsNot Nothing Then
                     Panel.NextJobReset.Staple = node.Value
                 End If
@@ -176,27 +176,27 @@ Partial Public Class CMessageUtility
 
             node = document.SelectSingleNode("//Panel/ScanDisplay")
             If node IsNot Nothing Then
-                node = document.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay")
+                node = document.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay/text()")
                 If node IsNot Nothing Then
                     Panel.ScanDisplay.AddressTypeDisplay = node.Value
                 End If
 
-                node = document.SelectSingleNode("//Panel/ScanDisplay/Display")
+                node = document.SelectSingleNode("//Panel/ScanDisplay/Display/text()")
                 If node IsNot Nothing Then
                     Panel.ScanDisplay.Display = node.Value
                 End If
 
-                node = document.SelectSingleNode("//Panel/ScanDisplay/Page")
+                node = document.SelectSingleNode("//Panel/ScanDisplay/Page/text()")
                 If node IsNot Nothing Then
                     Panel.ScanDisplay.Page = node.Value
                 End If
 
-                node = document.SelectSingleNode("//Panel/ScanDisplay/SearchKey")
+                node = document.SelectSingleNode("//Panel/ScanDisplay/SearchKey/text()")
                 If node IsNot Nothing Then
                     Panel.ScanDisplay.SearchKey = node.Value
                 End If
 
-                node = document.SelectSingleNode("//Panel/ScanDisplay/WellUse")
+                node = document.SelectSingleNode("//Panel/ScanDisplay/WellUse/text()")
                 If node IsNot Nothing Then
                     Panel.ScanDisplay.WellUse = node.Value
                 End If
@@ -204,17 +204,17 @@ Partial Public Class CMessageUtility
 
             node = document.SelectSingleNode("//Panel/SystemAutoReset")
             If node IsNot Nothing Then
-                node = document.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo")
+                node = document.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo/text()")
                 If node IsNot Nothing Then
                     Panel.SystemAutoReset.DefaultInfo = node.Value
                 End If
 
-                node = document.SelectSingleNode("//Panel/SystemAutoReset/Enable")
+                node = document.SelectSingleNode("//Panel/SystemAutoReset/Enable/text()")
                 If node IsNot Nothing Then
                     Panel.SystemAutoReset.Enable = node.Value
                 End If
 
-                node = document.SelectSingleNode("//Panel/SystemAutoReset/Time")
+                node = document.SelectSingleNode("//Panel/SystemAutoReset/Time/text()")
                 If node IsNot Nothing Then
                     Panel.SystemAutoReset.Time = node.Value
                 End If
@@ -245,8 +245,15 @@ Partial Public Class CMessageUtility
             Dim softkeyList As XmlNodeList = document.SelectNodes("//SoftKeySetting/SoftkeyList/Softkey")
 
             If Not softkeyList Is Nothing Then
+                Dim oldSoftKeySetting As DataObjectV71.Device.AdminSetting.Permanent.Parameter.CSoftKeySetting = Panel.SoftKeySetting
                 Panel.SoftKeySetting = Nothing
                 Panel.SoftKeySetting = New DataObjectV71.Device.AdminSetting.Permanent.Parameter.CSoftKeySetting()
+                If oldSoftKeySetting IsNot Nothing Then
+                    Panel.SoftKeySetting.SlideMenu = oldSoftKeySetting.SlideMenu
+                    Panel.SoftKeySetting.Tenkey = oldSoftKeySetting.Tenkey
+                    Panel.SoftKeySetting.ZoomDisplay = oldSoftKeySetting.ZoomDisplay
+                    Panel.SoftKeySetting.SlideMenuTheme = oldSoftKeySetting.SlideMenuTheme
+                End If
 
                 For Each softkey As XmlElement In softkeyList
                     If Not softkey Is Nothing Then
@@ -448,18 +455,16 @@ Partial Public Class CMessageUtility
             GroupAffiliationAppList = New CGroupAffiliationAppList()
             For Each node As XmlNode In nodes
                 group = New CGroupAffiliationApp
-                ' Element and text lists are both indexed by i, so they line up only while every
-                ' earlier GroupAffiliationApp has each child with text. An empty child still
-                ' counts as an element but has no text node, so Item(i) on the text list returns a
-                ' later entry's value or Nothing, and Nothing makes the read throw.
-                If Not node.SelectNodes("//GroupAffiliationApp/AppId", nsr).Item(i) Is Nothing Then
-                    group.AppId = node.SelectNodes("//GroupAffiliationApp/AppId/text()", nsr).Item(i).Value
+                ' Each child is read from this GroupAffiliationApp; a missing or empty one leaves the
+                ' field at the value it got from New.
+                If Not node.SelectSingleNode("AppId/text()", nsr) Is Nothing Then
+                    group.AppId = node.SelectSingleNode("AppId/text()", nsr).Value
                 End If
-                If Not node.SelectNodes("//GroupAffiliationApp/AppName", nsr).Item(i) Is Nothing Then
-                    group.AppName = node.SelectNodes("//GroupAffiliationApp/AppName/text()", nsr).Item(i).Value
+                If Not node.SelectSingleNode("AppName/text()", nsr) Is Nothing Then
+                    group.AppName = node.SelectSingleNode("AppName/text()", nsr).Value
                 End If
-                If Not node.SelectNodes("//GroupAffiliationApp/AppGroupIndex", nsr).Item(i) Is Nothing Then
-                    group.AppGroupIndex = node.SelectNodes("//GroupAffiliationApp/AppGroupIndex/text()", nsr).Item(i).Value
+                If Not node.SelectSingleNode("AppGroupIndex/text()", nsr) Is Nothing Then
+                    group.AppGroupIndex = node.SelectSingleNode("AppGroupIndex/text()", nsr).Value
                 End If
                 GroupAffiliationAppList.Add(group)
                 i = i + 1

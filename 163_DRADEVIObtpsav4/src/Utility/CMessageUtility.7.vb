@@ -40,7 +40,7 @@ Partial Public Class CMessageUtility
             Dim i As Integer = 0
 
             'FeedTrayの作成
-            xmlNodList = xmlDocument.SelectNodes("//OutputTrayStatusList/FeedTrayStatus")
+            xmlNodList = xmlDocument.SelectNodes("//FeedTrayStatusList/FeedTrayStatus")
             ' The list is replaced before parsing. If a query throws midway, the caller gets False
             ' together with a partly filled list.
             FeedTrayStatusList = Nothing
@@ -94,7 +94,7 @@ Partial Public Class CMessageUtility
         Try
             Dim i As Integer = 0
             'OutputTrayの作成
-            xmlNodList = xmlDocument.SelectNodes("//Toner/TonerStatusList/OutputTrayStatus")
+            xmlNodList = xmlDocument.SelectNodes("//OutputTrayStatusList/OutputTrayStatus")
             OutputTrayStatusList = Nothing
             OutputTrayStatusList = New COutputTrayStatusList
             For Each node As XmlNode In xmlNodList
