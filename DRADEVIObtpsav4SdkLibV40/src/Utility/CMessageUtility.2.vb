@@ -582,38 +582,36 @@ Namespace Utility
 
             Try
 
-                ' WebDavSetting only gates entry. Enable, CertificationCharSet, TimeOut and the
-                ' Proxy fields are searched from the document root, so the first matching element
-                ' anywhere in the message is read. Enable must have text or the call returns
-                ' False.
+                ' Enable, CertificationCharSet, TimeOut and the Proxy fields are read under
+                ' WebDavSetting only. Enable must have text or the call returns False.
                 xnd = xdoc.SelectSingleNode("//WebDavSetting")
                 If xnd Is Nothing Then
                     Return False
                 End If
 
                 ' WebDav
-                DeviceNetworkSetting.WebDav.Enable = xdoc.SelectSingleNode("//Enable/text()").Value
+                DeviceNetworkSetting.WebDav.Enable = xnd.SelectSingleNode(".//Enable/text()").Value
                 ' These two are written on every call, with whatever isNullStr yields for a
                 ' missing node.
-                DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(xdoc.SelectSingleNode("//CertificationCharSet/text()"))
-                DeviceNetworkSetting.WebDav.TimeOut = isNullStr(xdoc.SelectSingleNode("//TimeOut/text()"))
+                DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(xnd.SelectSingleNode(".//CertificationCharSet/text()"))
+                DeviceNetworkSetting.WebDav.TimeOut = isNullStr(xnd.SelectSingleNode(".//TimeOut/text()"))
                 ' サーバー情報
-                If xdoc.SelectSingleNode("//Proxy/Password/text()") IsNot Nothing Then
+                If xnd.SelectSingleNode(".//Proxy/Password/text()") IsNot Nothing Then
                     ' Each Proxy field is written only when its element has text, so absent or
                     ' empty fields keep the values already held.
-                    DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(xdoc.SelectSingleNode("//Proxy/Password/text()"))
+                    DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(xnd.SelectSingleNode(".//Proxy/Password/text()"))
                 End If
-                If xdoc.SelectSingleNode("//Proxy/PasswordEnable/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(xdoc.SelectSingleNode("//Proxy/PasswordEnable/text()"))
+                If xnd.SelectSingleNode(".//Proxy/PasswordEnable/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(xnd.SelectSingleNode(".//Proxy/PasswordEnable/text()"))
                 End If
-                If xdoc.SelectSingleNode("//Proxy/PortNo/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(xdoc.SelectSingleNode("//Proxy/PortNo/text()"))
+                If xnd.SelectSingleNode(".//Proxy/PortNo/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(xnd.SelectSingleNode(".//Proxy/PortNo/text()"))
                 End If
-                If xdoc.SelectSingleNode("//Proxy/ServerAddress/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(xdoc.SelectSingleNode("//Proxy/ServerAddress/text()"))
+                If xnd.SelectSingleNode(".//Proxy/ServerAddress/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(xnd.SelectSingleNode(".//Proxy/ServerAddress/text()"))
                 End If
-                If xdoc.SelectSingleNode("//Proxy/UserName/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(xdoc.SelectSingleNode("//Proxy/UserName/text()"))
+                If xnd.SelectSingleNode(".//Proxy/UserName/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(xnd.SelectSingleNode(".//Proxy/UserName/text()"))
                 End If
 
                 Return True

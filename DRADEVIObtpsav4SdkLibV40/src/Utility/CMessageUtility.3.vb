@@ -385,10 +385,10 @@ Namespace Utility
               ' the reply has one Index and one IpAddress.
               tmpDnsServer.Index = isNullStr([each].SelectNodes("//Server/Index/text()", nsmgr).Item(ix))
               tmpDnsServer.IpAddress = isNullStr([each].SelectNodes("//Server/IpAddress/text()", nsmgr).Item(ix))
-              ' Priority is optional. When there is no ix-th Priority, the new CDnsServer keeps
+              ' Priority is optional. When this Server has no Priority, the new CDnsServer keeps
               ' its default.
-              If [each].SelectNodes("//Server/Priority/text()", nsmgr).Item(ix) IsNot Nothing Then
-                tmpDnsServer.Priority = isNullStr([each].SelectNodes("//Server/Priority/text()", nsmgr).Item(ix))
+              If [each].SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing Then
+                tmpDnsServer.Priority = isNullStr([each].SelectSingleNode("Priority/text()", nsmgr))
               End If
               .DNSServerList.Add(tmpDnsServer.Copy())
 
@@ -549,8 +549,8 @@ Namespace Utility
               ' them.
               tmpWinsServerList.Index = isNullStr([each].SelectNodes("//Server/Index/text()", nsmgr).Item(ix))
               tmpWinsServerList.IpAddress = isNullStr([each].SelectNodes("//Server/IpAddress/text()", nsmgr).Item(ix))
-              If [each].SelectNodes("//Server/Priority/text()", nsmgr).Item(ix) IsNot Nothing Then
-                tmpWinsServerList.Priority = isNullStr([each].SelectNodes("//Server/Priority/text()", nsmgr).Item(ix))
+              If [each].SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing Then
+                tmpWinsServerList.Priority = isNullStr([each].SelectSingleNode("Priority/text()", nsmgr))
               End If
               .WinsServerList.Add(tmpWinsServerList.Copy)
               ix = ix + 1

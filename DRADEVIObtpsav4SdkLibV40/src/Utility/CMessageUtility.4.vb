@@ -286,37 +286,37 @@ Namespace Utility
                 ' leaves the caller's existing value untouched.
                 xmlnode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay")
                 If xmlnode IsNot Nothing Then
-                    xmlnode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AddressType")
+                    xmlnode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AddressType/text()")
                     If xmlnode IsNot Nothing Then
                         Panel.FaxDisplay.AddressType = xmlnode.Value
                     End If
 
-                    xmlnode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay")
+                    xmlnode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay/text()")
                     If xmlnode IsNot Nothing Then
                         Panel.FaxDisplay.AutoChangeReceiveDisplay = xmlnode.Value
                     End If
 
-                    xmlnode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay")
+                    xmlnode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay/text()")
                     If xmlnode IsNot Nothing Then
                         Panel.FaxDisplay.AutoChangeSendDisplay = xmlnode.Value
                     End If
 
-                    xmlnode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Display")
+                    xmlnode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Display/text()")
                     If xmlnode IsNot Nothing Then
                         Panel.FaxDisplay.Display = xmlnode.Value
                     End If
 
-                    xmlnode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Page")
+                    xmlnode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Page/text()")
                     If xmlnode IsNot Nothing Then
                         Panel.FaxDisplay.Page = xmlnode.Value
                     End If
 
-                    xmlnode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/SearchKey")
+                    xmlnode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/SearchKey/text()")
                     If xmlnode IsNot Nothing Then
                         Panel.FaxDisplay.SearchKey = xmlnode.Value
                     End If
 
-                    xmlnode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/WellUse")
+                    xmlnode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/WellUse/text()")
                     If xmlnode IsNot Nothing Then
                         Panel.FaxDisplay.WellUse = xmlnode.Value
                     End If
@@ -325,17 +325,17 @@ Namespace Utility
 
                 xmlnode = xmlDoc.SelectSingleNode("//Panel/InitialMode")
                 If xmlnode IsNot Nothing Then
-                    xmlnode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Copy")
+                    xmlnode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Copy/text()")
                     If xmlnode IsNot Nothing Then
                         Panel.InitialMode.CopyInfo = xmlnode.Value
                     End If
 
-                    xmlnode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Fax")
+                    xmlnode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Fax/text()")
                     If xmlnode IsNot Nothing Then
                         Panel.InitialMode.Fax = xmlnode.Value
                     End If
 
-                    xmlnode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Scan")
+                    xmlnode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Scan/text()")
                     If xmlnode IsNot Nothing Then
                         Panel.InitialMode.Scan = xmlnode.Value
                     End If
@@ -344,17 +344,17 @@ Namespace Utility
 
                 xmlnode = xmlDoc.SelectSingleNode("//Panel/NextJobReset")
                 If xmlnode IsNot Nothing Then
-                    xmlnode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Direction")
+                    xmlnode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Direction/text()")
                     If xmlnode IsNot Nothing Then
                         Panel.NextJobReset.Direction = xmlnode.Value
                     End If
 
-                    xmlnode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Send")
+                    xmlnode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Send/text()")
                     If xmlnode IsNot Nothing Then
                         Panel.NextJobReset.Send = xmlnode.Value
                     End If
 
-                    xmlnode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Staple")
+                    xmlnode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Staple/text()")
                     If xmlnode IsNot Nothing Then
                         Panel.NextJobReset.Staple = xmlnode.Value
                     End If
@@ -364,27 +364,27 @@ Namespace Utility
                 xmlnode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay")
                 If xmlnode IsNot Nothing Then
 
-                    xmlnode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay")
+                    xmlnode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay/text()")
                     If xmlnode IsNot Nothing Then
                         Panel.ScanDisplay.AddressTypeDisplay = xmlnode.Value
                     End If
 
-                    xmlnode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Display")
+                    xmlnode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Display/text()")
                     If xmlnode IsNot Nothing Then
                         Panel.ScanDisplay.Display = xmlnode.Value
                     End If
 
-                    xmlnode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Page")
+                    xmlnode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Page/text()")
                     If xmlnode IsNot Nothing Then
                         Panel.ScanDisplay.Page = xmlnode.Value
                     End If
 
-                    xmlnode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/SearchKey")
+                    xmlnode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/SearchKey/text()")
                     If xmlnode IsNot Nothing Then
                         Panel.ScanDisplay.SearchKey = xmlnode.Value
                     End If
 
-                    xmlnode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/WellUse")
+                    xmlnode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/WellUse/text()")
                     If xmlnode IsNot Nothing Then
                         Panel.ScanDisplay.WellUse = xmlnode.Value
                     End If
@@ -393,17 +393,17 @@ Namespace Utility
 
                 xmlnode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset")
                 If xmlnode IsNot Nothing Then
-                    xmlnode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo")
+                    xmlnode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo/text()")
                     If xmlnode IsNot Nothing Then
                         Panel.SystemAutoReset.DefaultInfo = xmlnode.Value
                     End If
 
-                    xmlnode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Enable")
+                    xmlnode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Enable/text()")
                     If xmlnode IsNot Nothing Then
                         Panel.SystemAutoReset.Enable = xmlnode.Value
                     End If
 
-                    xmlnode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Time")
+                    xmlnode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Time/text()")
                     If xmlnode IsNot Nothing Then
                         Panel.SystemAutoReset.Time = xmlnode.Value
                     End If
@@ -502,58 +502,58 @@ Namespace Utility
 
                 ' Every date and time part is optional and is set on its own. A reply that carries
                 ' only some parts leaves the other fields holding their previous values.
-                xmlnode = xmlDoc.SelectSingleNode("//DateTime/Time/Year")
+                xmlnode = xmlDoc.SelectSingleNode("//DateTime/Time/Year/text()")
                 If xmlnode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Year = xmlnode.Value
                 End If
 
-                xmlnode = xmlDoc.SelectSingleNode("//DateTime/Time/Month")
+                xmlnode = xmlDoc.SelectSingleNode("//DateTime/Time/Month/text()")
                 If xmlnode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Month = xmlnode.Value
                 End If
 
-                xmlnode = xmlDoc.SelectSingleNode("//DateTime/Time/Day")
+                xmlnode = xmlDoc.SelectSingleNode("//DateTime/Time/Day/text()")
                 If xmlnode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Day = xmlnode.Value
                 End If
 
-                xmlnode = xmlDoc.SelectSingleNode("//DateTime/Time/Hour")
+                xmlnode = xmlDoc.SelectSingleNode("//DateTime/Time/Hour/text()")
                 If xmlnode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Hour = xmlnode.Value
                 End If
 
-                xmlnode = xmlDoc.SelectSingleNode("//DateTime/Time/Minute")
+                xmlnode = xmlDoc.SelectSingleNode("//DateTime/Time/Minute/text()")
                 If xmlnode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Minute = xmlnode.Value
                 End If
 
-                xmlnode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Enable")
+                xmlnode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Enable/text()")
                 If xmlnode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Enable = xmlnode.Value
                 End If
 
-                xmlnode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection")
+                xmlnode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection/text()")
                 If xmlnode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.GmtDirection = xmlnode.Value
                 End If
 
-                xmlnode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Hour")
+                xmlnode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Hour/text()")
                 If xmlnode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Hour = xmlnode.Value
                 End If
 
-                xmlnode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Minute")
+                xmlnode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Minute/text()")
                 If xmlnode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Minute = xmlnode.Value
                 End If
 
 
-                xmlnode = xmlDoc.SelectSingleNode("//DateTime/SummerTime/Enable")
+                xmlnode = xmlDoc.SelectSingleNode("//DateTime/SummerTime/Enable/text()")
                 If xmlnode IsNot Nothing Then
                     SystemPermanentSetting.SummerTime.Enable = xmlnode.Value
                 End If
 
-                xmlnode = xmlDoc.SelectSingleNode("//DateTime/SummerTime/Value")
+                xmlnode = xmlDoc.SelectSingleNode("//DateTime/SummerTime/Value/text()")
                 If xmlnode IsNot Nothing Then
                     SystemPermanentSetting.SummerTime.Value = xmlnode.Value
                 End If
@@ -625,9 +625,9 @@ Namespace Utility
 
                     ProtectCopyProgramSetting = New Device.AdminSetting.Permanent.Parameter.CProtectCopyProgram()
 
-                    ProtectCopyProgramSetting.KeyNo = programNode.SelectSingleNode("//ProtectCopyProgram/KeyNo/text()", xmlNsMgr).Value
+                    ProtectCopyProgramSetting.KeyNo = programNode.SelectSingleNode("KeyNo/text()", xmlNsMgr).Value
 
-                    ProtectCopyProgramSetting.Lock = programNode.SelectSingleNode("//ProtectCopyProgram/Lock/text()", xmlNsMgr).Value
+                    ProtectCopyProgramSetting.Lock = programNode.SelectSingleNode("Lock/text()", xmlNsMgr).Value
 
                     OperationLevel.ProtectCopyProgramList.Add(ProtectCopyProgramSetting)
 

@@ -306,13 +306,13 @@ Namespace Utility
             Dim FeedTrayStatus As CFeedTrayStatus
             Dim NodeComponent As XmlNode
             Try
-                ' Loop nodes come only from FeedTrayStatus elements directly under an
-                ' OutputTrayStatusList. The field lookups below use //FeedTrayStatus, which counts
+                ' Loop nodes come only from FeedTrayStatus elements directly under a
+                ' FeedTrayStatusList. The field lookups below use //FeedTrayStatus, which counts
                 ' every FeedTrayStatus in the document. Position i lines up with the loop node
                 ' only when all of them sit in that list, in document order.
                 Dim i As Integer = 0
                 'Device
-                Dim FeedTrayStatusListList As XmlNodeList = xmldoc.SelectNodes("//OutputTrayStatusList/FeedTrayStatus")
+                Dim FeedTrayStatusListList As XmlNodeList = xmldoc.SelectNodes("//FeedTrayStatusList/FeedTrayStatus")
                 ' The caller's list variable is replaced with a fresh list, so the result holds
                 ' only trays from this message. A failure partway leaves just the trays read so
                 ' far.
@@ -366,10 +366,10 @@ Namespace Utility
             Dim NodeComponent As XmlNode
             Try
                 Dim i As Integer = 0
-                ' Loop nodes are OutputTrayStatus elements under //Toner/TonerStatusList. The
+                ' Loop nodes are OutputTrayStatus elements under //OutputTrayStatusList. The
                 ' field lookups count every OutputTrayStatus in the document by position i, so
                 ' both sets must coincide for the pairing to hold.
-                Dim OutputTrayStatusList_lst As XmlNodeList = xmldoc.SelectNodes("//Toner/TonerStatusList/OutputTrayStatus")
+                Dim OutputTrayStatusList_lst As XmlNodeList = xmldoc.SelectNodes("//OutputTrayStatusList/OutputTrayStatus")
                 OutputTrayStatusList = Nothing
                 ' The caller's variable is replaced, not appended to. A failure partway leaves the
                 ' entries read so far.

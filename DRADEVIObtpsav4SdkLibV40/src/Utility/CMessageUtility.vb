@@ -420,10 +420,6 @@ Namespace Utility
                     SendJobInf.ScanConfiguration.IsThick = False
                     SendJobInf.ScanConfiguration.IsNegPosReverse = False
                     SendJobInf.ScanConfiguration.IsNoImageAreaErase = False
-                    ' This early return ends the method after a ScanConfiguration element is read,
-                    ' so SendConfiguration is applied only when the reply has no
-                    ' ScanConfiguration.
-                    Return True
                 Else
                     Return False
                 End If
