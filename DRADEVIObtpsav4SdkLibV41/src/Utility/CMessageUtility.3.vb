@@ -483,11 +483,10 @@ Namespace Utility
                             ' in the document, and Item(i) picks the one at position i.
                             Value.Index = isNullStr(node.SelectNodes("//Server/Index/text()", mgr).Item(i))
                             Value.IpAddress = isNullStr(node.SelectNodes("//Server/IpAddress/text()", mgr).Item(i))
-                            ' Item returns Nothing when i is past the end of the list or that
-                            ' Server has no Priority text. In that case Priority keeps the value a
-                            ' new CDnsServer starts with.
-                            If node.SelectNodes("//Server/Priority/text()", mgr).Item(i) IsNot Nothing Then
-                                Value.Priority = isNullStr(node.SelectNodes("//Server/Priority/text()", mgr).Item(i))
+                            ' When this Server has no Priority text, Priority keeps the value a new CDnsServer
+                            ' starts with.
+                            If node.SelectSingleNode("Priority/text()", mgr) IsNot Nothing Then
+                                Value.Priority = isNullStr(node.SelectSingleNode("Priority/text()", mgr))
                             End If
 
                             .DNSServerList.Add(Value.Copy)

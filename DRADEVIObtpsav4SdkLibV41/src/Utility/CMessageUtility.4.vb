@@ -440,7 +440,7 @@ Namespace Utility
             '-- /GetDeviceStatus/Device/AdminInfo/PartsStatus/PartStatus/FeedTray/FeedTrayStatusList/FeedTrayStatus
             Try
                 Dim i As Integer = 0
-                xList = xmlDoc.SelectNodes("//OutputTrayStatusList/FeedTrayStatus")
+                xList = xmlDoc.SelectNodes("//FeedTrayStatusList/FeedTrayStatus")
                 ' Because the ByRef list is replaced before the loop, a failure partway through
                 ' leaves the caller with the entries read so far and a False result.
                 FeedTrayStatusList = Nothing
@@ -503,10 +503,10 @@ Namespace Utility
             xmlNameSpace.AddNamespace("m", MessageNamespace)
             '-----------------------------------------------------------
 
-            '-- /GetDeviceStatus/Device/AdminInfo/PartsStatus/PartStatus/Toner/TonerStatusList/OutputTrayStatus
+            '-- /GetDeviceStatus/Device/AdminInfo/PartsStatus/PartStatus/OutputTray/OutputTrayStatusList/OutputTrayStatus
             Try
                 Dim i As Integer = 0
-                xList = xmlDoc.SelectNodes("//Toner/TonerStatusList/OutputTrayStatus")
+                xList = xmlDoc.SelectNodes("//OutputTrayStatusList/OutputTrayStatus")
                 OutputTrayStatusList = Nothing
                 OutputTrayStatusList = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminInfo.PartStatus.COutputTrayStatusList
                 For Each xn In xList

@@ -469,37 +469,37 @@ Namespace Utility
                 ' optional groups. Each child inside a group is checked on its own.
                 If Not nodeList Is Nothing Then
                     '宛先種別
-                    nodeList = XmlDoc.SelectSingleNode("//Panel/FaxDisplay/AddressType")
+                    nodeList = XmlDoc.SelectSingleNode("//Panel/FaxDisplay/AddressType/text()")
                     If Not nodeList Is Nothing Then
                         Panel.FaxDisplay.AddressType = nodeList.Value
                     End If
                     '受信モード変更方法
-                    nodeList = XmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay")
+                    nodeList = XmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay/text()")
                     If Not nodeList Is Nothing Then
                         Panel.FaxDisplay.AutoChangeReceiveDisplay = nodeList.Value
                     End If
                     '送信モード変更方法
-                    nodeList = XmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay")
+                    nodeList = XmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay/text()")
                     If Not nodeList Is Nothing Then
                         Panel.FaxDisplay.AutoChangeSendDisplay = nodeList.Value
                     End If
                     '表示項目
-                    nodeList = XmlDoc.SelectSingleNode("//Panel/FaxDisplay/Display")
+                    nodeList = XmlDoc.SelectSingleNode("//Panel/FaxDisplay/Display/text()")
                     If Not nodeList Is Nothing Then
                         Panel.FaxDisplay.Display = nodeList.Value
                     End If
                     '表示ページ
-                    nodeList = XmlDoc.SelectSingleNode("//Panel/FaxDisplay/Page")
+                    nodeList = XmlDoc.SelectSingleNode("//Panel/FaxDisplay/Page/text()")
                     If Not nodeList Is Nothing Then
                         Panel.FaxDisplay.Page = nodeList.Value
                     End If
                     '宛先検索キー
-                    nodeList = XmlDoc.SelectSingleNode("//Panel/FaxDisplay/SearchKey")
+                    nodeList = XmlDoc.SelectSingleNode("//Panel/FaxDisplay/SearchKey/text()")
                     If Not nodeList Is Nothing Then
                         Panel.FaxDisplay.SearchKey = nodeList.Value
                     End If
                     '実行して送信
-                    nodeList = XmlDoc.SelectSingleNode("//Panel/FaxDisplay/WellUse")
+                    nodeList = XmlDoc.SelectSingleNode("//Panel/FaxDisplay/WellUse/text()")
                     If Not nodeList Is Nothing Then
                         Panel.FaxDisplay.WellUse = nodeList.Value
                     End If
@@ -509,17 +509,17 @@ Namespace Utility
                 nodeList = XmlDoc.SelectSingleNode("//Panel/InitialMode")
                 If Not nodeList Is Nothing Then
                     'Copy
-                    nodeList = XmlDoc.SelectSingleNode("//Panel/InitialMode/Copy")
+                    nodeList = XmlDoc.SelectSingleNode("//Panel/InitialMode/Copy/text()")
                     If Not nodeList Is Nothing Then
                         Panel.InitialMode.CopyInfo = nodeList.Value
                     End If
                     'Fax
-                    nodeList = XmlDoc.SelectSingleNode("//Panel/InitialMode/Fax")
+                    nodeList = XmlDoc.SelectSingleNode("//Panel/InitialMode/Fax/text()")
                     If Not nodeList Is Nothing Then
                         Panel.InitialMode.Fax = nodeList.Value
                     End If
                     'Scan
-                    nodeList = XmlDoc.SelectSingleNode("//Panel/InitialMode/Scan")
+                    nodeList = XmlDoc.SelectSingleNode("//Panel/InitialMode/Scan/text()")
                     If Not nodeList Is Nothing Then
                         Panel.InitialMode.Scan = nodeList.Value
                     End If
@@ -530,17 +530,17 @@ Namespace Utility
                 If Not nodeList Is Nothing Then
 
                     '次ジョブ継続設定(方向)
-                    nodeList = XmlDoc.SelectSingleNode("//Panel/NextJobReset/Direction")
+                    nodeList = XmlDoc.SelectSingleNode("//Panel/NextJobReset/Direction/text()")
                     If Not nodeList Is Nothing Then
                         Panel.NextJobReset.Direction = nodeList.Value
                     End If
                     '次ジョブ継続設定(Send)
-                    nodeList = XmlDoc.SelectSingleNode("//Panel/NextJobReset/Send")
+                    nodeList = XmlDoc.SelectSingleNode("//Panel/NextJobReset/Send/text()")
                     If Not nodeList Is Nothing Then
                         Panel.NextJobReset.Send = nodeList.Value
                     End If
                     '次ジョブ継続設定(ステープル)
-                    nodeList = XmlDoc.SelectSingleNode("//Panel/NextJobReset/Staple")
+                    nodeList = XmlDoc.SelectSingleNode("//Panel/NextJobReset/Staple/text()")
                     If Not nodeList Is Nothing Then
                         Panel.NextJobReset.Staple = nodeList.Value
                     End If
@@ -550,27 +550,27 @@ Namespace Utility
                 nodeList = XmlDoc.SelectSingleNode("//Panel/ScanDisplay")
                 If Not nodeList Is Nothing Then
                     '宛先種別
-                    nodeList = XmlDoc.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay")
+                    nodeList = XmlDoc.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay/text()")
                     If Not nodeList Is Nothing Then
                         Panel.ScanDisplay.AddressTypeDisplay = nodeList.Value
                     End If
                     '表示項目
-                    nodeList = XmlDoc.SelectSingleNode("//Panel/ScanDisplay/Display")
+                    nodeList = XmlDoc.SelectSingleNode("//Panel/ScanDisplay/Display/text()")
                     If Not nodeList Is Nothing Then
                         Panel.ScanDisplay.Display = nodeList.Value
                     End If
                     '表示ページ
-                    nodeList = XmlDoc.SelectSingleNode("//Panel/ScanDisplay/Page")
+                    nodeList = XmlDoc.SelectSingleNode("//Panel/ScanDisplay/Page/text()")
                     If Not nodeList Is Nothing Then
                         Panel.ScanDisplay.Page = nodeList.Value
                     End If
                     '宛先検索キー
-                    nodeList = XmlDoc.SelectSingleNode("//Panel/ScanDisplay/SearchKey")
+                    nodeList = XmlDoc.SelectSingleNode("//Panel/ScanDisplay/SearchKey/text()")
                     If Not nodeList Is Nothing Then
                         Panel.ScanDisplay.SearchKey = nodeList.Value
                     End If
                     '実行して送信
-                    nodeList = XmlDoc.SelectSingleNode("//Panel/ScanDisplay/WellUse")
+                    nodeList = XmlDoc.SelectSingleNode("//Panel/ScanDisplay/WellUse/text()")
                     If Not nodeList Is Nothing Then
                         Panel.ScanDisplay.WellUse = nodeList.Value
                     End If
@@ -580,17 +580,17 @@ Namespace Utility
                 nodeList = XmlDoc.SelectSingleNode("//Panel/SystemAutoReset")
                 If Not nodeList Is Nothing Then
                     '画面指定固定
-                    nodeList = XmlDoc.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo")
+                    nodeList = XmlDoc.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo/text()")
                     If Not nodeList Is Nothing Then
                         Panel.SystemAutoReset.DefaultInfo = nodeList.Value
                     End If
                     '有効/無効設定
-                    nodeList = XmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Enable")
+                    nodeList = XmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Enable/text()")
                     If Not nodeList Is Nothing Then
                         Panel.SystemAutoReset.Enable = nodeList.Value
                     End If
                     '指定時間
-                    nodeList = XmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Time")
+                    nodeList = XmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Time/text()")
                     If Not nodeList Is Nothing Then
                         Panel.SystemAutoReset.Time = nodeList.Value
                     End If
@@ -703,37 +703,37 @@ Namespace Utility
                 End If
 
                 '年
-                nodeList = XmlDoc.SelectSingleNode("//DateTime/Time/Year")
+                nodeList = XmlDoc.SelectSingleNode("//DateTime/Time/Year/text()")
                 If Not nodeList Is Nothing Then
                     SystemPermanentSetting.ComDateTime.Year = nodeList.Value
                 End If
 
                 '月
-                nodeList = XmlDoc.SelectSingleNode("//DateTime/Time/Month")
+                nodeList = XmlDoc.SelectSingleNode("//DateTime/Time/Month/text()")
                 If Not nodeList Is Nothing Then
                     SystemPermanentSetting.ComDateTime.Month = nodeList.Value
                 End If
 
                 '日
-                nodeList = XmlDoc.SelectSingleNode("//DateTime/Time/Day")
+                nodeList = XmlDoc.SelectSingleNode("//DateTime/Time/Day/text()")
                 If Not nodeList Is Nothing Then
                     SystemPermanentSetting.ComDateTime.Day = nodeList.Value
                 End If
 
                 '時
-                nodeList = XmlDoc.SelectSingleNode("//DateTime/Time/Hour")
+                nodeList = XmlDoc.SelectSingleNode("//DateTime/Time/Hour/text()")
                 If Not nodeList Is Nothing Then
                     SystemPermanentSetting.ComDateTime.Hour = nodeList.Value
                 End If
 
                 '分
-                nodeList = XmlDoc.SelectSingleNode("//DateTime/Time/Minute")
+                nodeList = XmlDoc.SelectSingleNode("//DateTime/Time/Minute/text()")
                 If Not nodeList Is Nothing Then
                     SystemPermanentSetting.ComDateTime.Minute = nodeList.Value
                 End If
 
                 '第2タイムゾーン設定-有効/無効設定
-                nodeList = XmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Enable")
+                nodeList = XmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Enable/text()")
                 If Not nodeList Is Nothing Then
                     ' TimeZone2 is read from under Time, while SummerTime is read from directly
                     ' under DateTime, matching the two paths used here.
@@ -741,31 +741,31 @@ Namespace Utility
                 End If
 
                 '第2タイムゾーン設定-正負
-                nodeList = XmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection")
+                nodeList = XmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection/text()")
                 If Not nodeList Is Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.GmtDirection = nodeList.Value
                 End If
 
                 '第2タイムゾーン設定-時間
-                nodeList = XmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Hour")
+                nodeList = XmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Hour/text()")
                 If Not nodeList Is Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Hour = nodeList.Value
                 End If
 
                 '第2タイムゾーン設定-分
-                nodeList = XmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Minute")
+                nodeList = XmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Minute/text()")
                 If Not nodeList Is Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Minute = nodeList.Value
                 End If
 
                 'サマータイム設定-有効/無効
-                nodeList = XmlDoc.SelectSingleNode("//DateTime/SummerTime/Enable")
+                nodeList = XmlDoc.SelectSingleNode("//DateTime/SummerTime/Enable/text()")
                 If Not nodeList Is Nothing Then
                     SystemPermanentSetting.SummerTime.Enable = nodeList.Value
                 End If
 
                 'サマータイム設定-設定値
-                nodeList = XmlDoc.SelectSingleNode("//DateTime/SummerTime/Value")
+                nodeList = XmlDoc.SelectSingleNode("//DateTime/SummerTime/Value/text()")
                 If Not nodeList Is Nothing Then
                     SystemPermanentSetting.SummerTime.Value = nodeList.Value
                 End If

@@ -440,15 +440,11 @@ Namespace Utility
                     SendJobInf.ScanConfiguration.IsNegPosReverse = False
                     SendJobInf.ScanConfiguration.IsNoImageAreaErase = False
                     'End Task #27641
-                    Return True
                 Else
                     Return False
                 End If
             End If
 
-            ' Reached only when no ScanConfiguration was found, because the scan branch returns
-            ' early. SendConfiguration is therefore read only from replies without a
-            ' ScanConfiguration.
             XmlSettingNode = xmlDoc.SelectSingleNode("//SendConfiguration")
             If XmlSettingNode IsNot Nothing Then
                 Xs = New XmlSerializer(GetType(DataObjectV41.Device.Address.Parameter.CSendConfiguration))
