@@ -460,52 +460,50 @@ Namespace Utility
             '20150729 add withdraw 3197 start
             Dim node As XmlNode
             Try
-                ' Only the presence of WebDavSetting is checked. The fields below are looked up
-                ' across the whole reply, not only inside that element.
+                ' The fields below are looked up inside WebDavSetting only.
                 node = doc.SelectSingleNode("//WebDavSetting")
                 If node Is Nothing Then
                     Return False
                 End If
                 ' Enable is required. An empty or missing Enable throws and returns False.
-                ' "//Enable" takes the first Enable element anywhere in the document.
-                DeviceNetworkSetting.WebDav.Enable = doc.SelectSingleNode("//Enable/text()").Value
+                DeviceNetworkSetting.WebDav.Enable = node.SelectSingleNode(".//Enable/text()").Value
                 ' CertificationCharSet and TimeOut are always assigned, even when absent. The
                 ' remaining fields are assigned only when present, so absent ones keep their
                 ' previous values.
-                DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(doc.SelectSingleNode("//CertificationCharSet/text()"))
-                DeviceNetworkSetting.WebDav.TimeOut = isNullStr(doc.SelectSingleNode("//TimeOut/text()"))
-                If doc.SelectSingleNode("//Proxy/Password/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(doc.SelectSingleNode("//Proxy/Password/text()"))
+                DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(node.SelectSingleNode(".//CertificationCharSet/text()"))
+                DeviceNetworkSetting.WebDav.TimeOut = isNullStr(node.SelectSingleNode(".//TimeOut/text()"))
+                If node.SelectSingleNode(".//Proxy/Password/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(node.SelectSingleNode(".//Proxy/Password/text()"))
                 End If
-                If doc.SelectSingleNode("//Proxy/PasswordEnable/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(doc.SelectSingleNode("//Proxy/PasswordEnable/text()"))
+                If node.SelectSingleNode(".//Proxy/PasswordEnable/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(node.SelectSingleNode(".//Proxy/PasswordEnable/text()"))
                 End If
-                If doc.SelectSingleNode("//Proxy/PortNo/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(doc.SelectSingleNode("//Proxy/PortNo/text()"))
+                If node.SelectSingleNode(".//Proxy/PortNo/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(node.SelectSingleNode(".//Proxy/PortNo/text()"))
                 End If
-                If doc.SelectSingleNode("//Proxy/ServerAddress/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(doc.SelectSingleNode("//Proxy/ServerAddress/text()"))
+                If node.SelectSingleNode(".//Proxy/ServerAddress/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(node.SelectSingleNode(".//Proxy/ServerAddress/text()"))
                 End If
-                If doc.SelectSingleNode("//Proxy/UserName/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(doc.SelectSingleNode("//Proxy/UserName/text()"))
+                If node.SelectSingleNode(".//Proxy/UserName/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(node.SelectSingleNode(".//Proxy/UserName/text()"))
                 End If
-                If doc.SelectSingleNode("//ChunkSend/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(doc.SelectSingleNode("//ChunkSend/text()"))
+                If node.SelectSingleNode(".//ChunkSend/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(node.SelectSingleNode(".//ChunkSend/text()"))
                 End If
-                If doc.SelectSingleNode("//VerificationStrength/ExpirationDate/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = isNullStr(doc.SelectSingleNode("//VerificationStrength/ExpirationDate/text()"))
+                If node.SelectSingleNode(".//VerificationStrength/ExpirationDate/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = isNullStr(node.SelectSingleNode(".//VerificationStrength/ExpirationDate/text()"))
                 End If
-                If doc.SelectSingleNode("//VerificationStrength/CN/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(doc.SelectSingleNode("//VerificationStrength/CN/text()"))
+                If node.SelectSingleNode(".//VerificationStrength/CN/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(node.SelectSingleNode(".//VerificationStrength/CN/text()"))
                 End If
-                If doc.SelectSingleNode("//VerificationStrength/KeyDirections/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = isNullStr(doc.SelectSingleNode("//VerificationStrength/KeyDirections/text()"))
+                If node.SelectSingleNode(".//VerificationStrength/KeyDirections/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = isNullStr(node.SelectSingleNode(".//VerificationStrength/KeyDirections/text()"))
                 End If
-                If doc.SelectSingleNode("//VerificationStrength/Chain/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(doc.SelectSingleNode("//VerificationStrength/Chain/text()"))
+                If node.SelectSingleNode(".//VerificationStrength/Chain/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(node.SelectSingleNode(".//VerificationStrength/Chain/text()"))
                 End If
-                If doc.SelectSingleNode("//VerificationStrength/LapseConfirmation/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = isNullStr(doc.SelectSingleNode("//VerificationStrength/LapseConfirmation/text()"))
+                If node.SelectSingleNode(".//VerificationStrength/LapseConfirmation/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = isNullStr(node.SelectSingleNode(".//VerificationStrength/LapseConfirmation/text()"))
                 End If
                 Return True
             Catch ex As Exception

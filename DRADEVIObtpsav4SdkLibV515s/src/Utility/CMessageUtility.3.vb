@@ -388,14 +388,15 @@ Partial Public Class CMessageUtility
                         ' order and returns Nothing past the end.
                         dnsServer.Index = isNullStr(dnsServerNode.SelectNodes("//Server/Index/text()", _nameSpace).Item(index))
                         dnsServer.IpAddress = isNullStr(dnsServerNode.SelectNodes("//Server/IpAddress/text()", _nameSpace).Item(index))
-                        ' Priority is assigned only when a text node exists at this position;
+                        ' Priority is assigned only when this Server has a Priority text node;
                         ' otherwise the value from the new CDnsServer stays.
-                        If dnsServerNode.SelectNodes("//Server/Priority/text()", _nameSpace).Item(index) IsNot Nothing Then
-                            dnsServer.Priority = isNullStr(dnsServerNode.SelectNodes("//Server/Priority/text()", _nameSpace).Item(index))
+                        If dnsServerNode.SelectSingleNode("Priority/text()", _nameSpace) IsNot Nothing Then
+                            dnsServer.Priority = isNullStr(dnsServerNode.SelectSingleNode("Priority/text()", _nameSpace))
                         End If
                         .DNSServerList.Add(dnsServer.Copy())
                         index += 1
                     Next dnsServerNode
+                    Dim dnsIpv4Count As Integer = index
 
                     .DNSIpv6ServerList = Nothing
                     .DNSIpv6ServerList = New Network.Parameter.CDNSIpv6ServerList()
@@ -411,9 +412,9 @@ Partial Public Class CMessageUtility
                         index += 1
                     Next dnsIpv6ServerNode
 
-                    ' Pads DNSServerList with empty entries from the current index through 7. With
-                    ' index at 5, entries are added for 5, 6 and 7; at 8 or more, none are added.
-                    For index = index To 7
+                    ' Pads DNSServerList with empty entries from the number of IPv4 servers through 7.
+                    ' With 5 servers, entries are added for 5, 6 and 7; at 8 or more, none are added.
+                    For index = dnsIpv4Count To 7
                         dnsServer = New Network.Parameter.CDnsServer
                         .DNSServerList.Add(dnsServer.Copy())
                     Next

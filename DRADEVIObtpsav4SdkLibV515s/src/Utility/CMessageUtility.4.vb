@@ -275,11 +275,10 @@ Partial Public Class CMessageUtility
                         ' exactly one Index and one IpAddress text.
                         WinsServer.Index = isNullStr(WinsServerNode.SelectNodes("//Server/Index/text()", NamespaceManager).Item(Count))
                         WinsServer.IpAddress = isNullStr(WinsServerNode.SelectNodes("//Server/IpAddress/text()", NamespaceManager).Item(Count))
-                        ' XmlNodeList.Item returns Nothing when Count is past the end of the list.
-                        ' When the reply has fewer Priority texts than servers, Priority is left
-                        ' at the value a new CWinsServer starts with.
-                        If WinsServerNode.SelectNodes("//Server/Priority/text()", NamespaceManager).Item(Count) IsNot Nothing Then
-                           WinsServer.Priority = isNullStr(WinsServerNode.SelectNodes("//Server/Priority/text()", NamespaceManager).Item(Count))
+                        ' When a Server has no Priority text, Priority is left at the value a new
+                        ' CWinsServer starts with.
+                        If WinsServerNode.SelectSingleNode("Priority/text()", NamespaceManager) IsNot Nothing Then
+                           WinsServer.Priority = isNullStr(WinsServerNode.SelectSingleNode("Priority/text()", NamespaceManager))
                         End If
                         .WinsServerList.Add(WinsServer.Copy())
                         Count = Count + 1
@@ -689,31 +688,31 @@ Partial Public Class CMessageUtility
             ' property unchanged. The InitialMode, NextJobReset, ScanDisplay and SystemAutoReset
             ' blocks below follow the same pattern.
             If MessageSystemNode IsNot Nothing Then
-                MessageSystemNode = Document.SelectSingleNode("//Panel/FaxDisplay/AddressType")
+                MessageSystemNode = Document.SelectSingleNode("//Panel/FaxDisplay/AddressType/text()")
                 If MessageSystemNode IsNot Nothing Then
                     Panel.FaxDisplay.AddressType = MessageSystemNode.Value()
                 End If
-                MessageSystemNode = Document.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay")
+                MessageSystemNode = Document.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay/text()")
                 If MessageSystemNode IsNot Nothing Then
                     Panel.FaxDisplay.AutoChangeReceiveDisplay = MessageSystemNode.Value()
                 End If
-                MessageSystemNode = Document.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay")
+                MessageSystemNode = Document.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay/text()")
                 If MessageSystemNode IsNot Nothing Then
                     Panel.FaxDisplay.AutoChangeSendDisplay = MessageSystemNode.Value()
                 End If
-                MessageSystemNode = Document.SelectSingleNode("//Panel/FaxDisplay/Display")
+                MessageSystemNode = Document.SelectSingleNode("//Panel/FaxDisplay/Display/text()")
                 If MessageSystemNode IsNot Nothing Then
                     Panel.FaxDisplay.Display = MessageSystemNode.Value()
                 End If
-                MessageSystemNode = Document.SelectSingleNode("//Panel/FaxDisplay/Page")
+                MessageSystemNode = Document.SelectSingleNode("//Panel/FaxDisplay/Page/text()")
                 If MessageSystemNode IsNot Nothing Then
                     Panel.FaxDisplay.Page = MessageSystemNode.Value()
                 End If
-                MessageSystemNode = Document.SelectSingleNode("//Panel/FaxDisplay/SearchKey")
+                MessageSystemNode = Document.SelectSingleNode("//Panel/FaxDisplay/SearchKey/text()")
                 If MessageSystemNode IsNot Nothing Then
                     Panel.FaxDisplay.SearchKey = MessageSystemNode.Value()
                 End If
-                MessageSystemNode = Document.SelectSingleNode("//Panel/FaxDisplay/WellUse")
+                MessageSystemNode = Document.SelectSingleNode("//Panel/FaxDisplay/WellUse/text()")
                 If MessageSystemNode IsNot Nothing Then
                     Panel.FaxDisplay.WellUse = MessageSystemNode.Value()
                 End If
@@ -722,15 +721,15 @@ Partial Public Class CMessageUtility
             '削除不能
             MessageSystemNode = Document.SelectSingleNode("//Panel/InitialMode")
             If MessageSystemNode IsNot Nothing Then
-                MessageSystemNode = Document.SelectSingleNode("//Panel/InitialMode/Copy")
+                MessageSystemNode = Document.SelectSingleNode("//Panel/InitialMode/Copy/text()")
                 If MessageSystemNode IsNot Nothing Then
                     Panel.InitialMode.CopyInfo = MessageSystemNode.Value()
                 End If
-                MessageSystemNode = Document.SelectSingleNode("//Panel/InitialMode/Fax")
+                MessageSystemNode = Document.SelectSingleNode("//Panel/InitialMode/Fax/text()")
                 If MessageSystemNode IsNot Nothing Then
                     Panel.InitialMode.Fax = MessageSystemNode.Value()
                 End If
-                MessageSystemNode = Document.SelectSingleNode("//Panel/InitialMode/Scan")
+                MessageSystemNode = Document.SelectSingleNode("//Panel/InitialMode/Scan/text()")
                 If MessageSystemNode IsNot Nothing Then
                     Panel.InitialMode.Scan = MessageSystemNode.Value()
                 End If
@@ -739,15 +738,15 @@ Partial Public Class CMessageUtility
             '削除不能
             MessageSystemNode = Document.SelectSingleNode("//Panel/NextJobReset")
             If MessageSystemNode IsNot Nothing Then
-                MessageSystemNode = Document.SelectSingleNode("//Panel/NextJobReset/Direction")
+                MessageSystemNode = Document.SelectSingleNode("//Panel/NextJobReset/Direction/text()")
                 If MessageSystemNode IsNot Nothing Then
                     Panel.NextJobReset.Direction = MessageSystemNode.Value()
                 End If
-                MessageSystemNode = Document.SelectSingleNode("//Panel/NextJobReset/Send")
+                MessageSystemNode = Document.SelectSingleNode("//Panel/NextJobReset/Send/text()")
                 If MessageSystemNode IsNot Nothing Then
                     Panel.NextJobReset.Send = MessageSystemNode.Value()
                 End If
-                MessageSystemNode = Document.SelectSingleNode("//Panel/NextJobReset/Staple")
+                MessageSystemNode = Document.SelectSingleNode("//Panel/NextJobReset/Staple/text()")
                 If MessageSystemNode IsNot Nothing Then
                     Panel.NextJobReset.Staple = MessageSystemNode.Value()
                 End If
@@ -756,23 +755,23 @@ Partial Public Class CMessageUtility
             '削除不能
             MessageSystemNode = Document.SelectSingleNode("//Panel/ScanDisplay")
             If MessageSystemNode IsNot Nothing Then
-                MessageSystemNode = Document.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay")
+                MessageSystemNode = Document.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay/text()")
                 If MessageSystemNode IsNot Nothing Then
                     Panel.ScanDisplay.AddressTypeDisplay = MessageSystemNode.Value()
                 End If
-                MessageSystemNode = Document.SelectSingleNode("//Panel/ScanDisplay/Display")
+                MessageSystemNode = Document.SelectSingleNode("//Panel/ScanDisplay/Display/text()")
                 If MessageSystemNode IsNot Nothing Then
                     Panel.ScanDisplay.Display = MessageSystemNode.Value()
                 End If
-                MessageSystemNode = Document.SelectSingleNode("//Panel/ScanDisplay/Page")
+                MessageSystemNode = Document.SelectSingleNode("//Panel/ScanDisplay/Page/text()")
                 If MessageSystemNode IsNot Nothing Then
                     Panel.ScanDisplay.Page = MessageSystemNode.Value()
                 End If
-                MessageSystemNode = Document.SelectSingleNode("//Panel/ScanDisplay/SearchKey")
+                MessageSystemNode = Document.SelectSingleNode("//Panel/ScanDisplay/SearchKey/text()")
                 If MessageSystemNode IsNot Nothing Then
                     Panel.ScanDisplay.SearchKey = MessageSystemNode.Value()
                 End If
-                MessageSystemNode = Document.SelectSingleNode("//Panel/ScanDisplay/WellUse")
+                MessageSystemNode = Document.SelectSingleNode("//Panel/ScanDisplay/WellUse/text()")
                 If MessageSystemNode IsNot Nothing Then
                     Panel.ScanDisplay.WellUse = MessageSystemNode.Value()
                 End If
@@ -781,15 +780,15 @@ Partial Public Class CMessageUtility
             '削除不能
             MessageSystemNode = Document.SelectSingleNode("//Panel/SystemAutoReset")
             If MessageSystemNode IsNot Nothing Then
-                MessageSystemNode = Document.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo")
+                MessageSystemNode = Document.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo/text()")
                 If MessageSystemNode IsNot Nothing Then
                     Panel.SystemAutoReset.DefaultInfo = MessageSystemNode.Value()
                 End If
-                MessageSystemNode = Document.SelectSingleNode("//Panel/SystemAutoReset/Enable")
+                MessageSystemNode = Document.SelectSingleNode("//Panel/SystemAutoReset/Enable/text()")
                 If MessageSystemNode IsNot Nothing Then
                     Panel.SystemAutoReset.Enable = MessageSystemNode.Value()
                 End If
-                MessageSystemNode = Document.SelectSingleNode("//Panel/SystemAutoReset/Time")
+                MessageSystemNode = Document.SelectSingleNode("//Panel/SystemAutoReset/Time/text()")
                 If MessageSystemNode IsNot Nothing Then
                     Panel.SystemAutoReset.Time = MessageSystemNode.Value()
                 End If

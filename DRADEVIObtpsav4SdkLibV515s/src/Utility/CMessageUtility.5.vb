@@ -46,53 +46,53 @@ Partial Public Class CMessageUtility
             End If
             '日付時刻
             ' 年
-            pNode = xmlDoc.SelectSingleNode("//DateTime/Time/Year")
+            pNode = xmlDoc.SelectSingleNode("//DateTime/Time/Year/text()")
             If Not pNode Is Nothing Then
                 SystemPermanentSetting.ComDateTime.Year = pNode.Value
             End If
             ' 月
-            pNode = xmlDoc.SelectSingleNode("//DateTime/Time/Month")
+            pNode = xmlDoc.SelectSingleNode("//DateTime/Time/Month/text()")
             If Not pNode Is Nothing Then
                 SystemPermanentSetting.ComDateTime.Month = pNode.Value
             End If
             ' 日
-            pNode = xmlDoc.SelectSingleNode("//DateTime/Time/Day")
+            pNode = xmlDoc.SelectSingleNode("//DateTime/Time/Day/text()")
             If Not pNode Is Nothing Then
                 SystemPermanentSetting.ComDateTime.Day = pNode.Value
             End If
             ' 時
-            pNode = xmlDoc.SelectSingleNode("//DateTime/Time/Hour")
+            pNode = xmlDoc.SelectSingleNode("//DateTime/Time/Hour/text()")
             If Not pNode Is Nothing Then
                 SystemPermanentSetting.ComDateTime.Hour = pNode.Value
             End If
             ' 分
-            pNode = xmlDoc.SelectSingleNode("//DateTime/Time/Minute")
+            pNode = xmlDoc.SelectSingleNode("//DateTime/Time/Minute/text()")
             If Not pNode Is Nothing Then
                 SystemPermanentSetting.ComDateTime.Minute = pNode.Value
             End If
             'タイムゾーン（その2）
-            pNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Enable") '設定状態
+            pNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Enable/text()") '設定状態
             If Not pNode Is Nothing Then
                 SystemPermanentSetting.ComDateTime.TimeZone2.Enable = pNode.Value
             End If
-            pNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection") '基準時間との差分の方向
+            pNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection/text()") '基準時間との差分の方向
             If Not pNode Is Nothing Then
                 SystemPermanentSetting.ComDateTime.TimeZone2.GmtDirection = pNode.Value
             End If
-            pNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Hour") '基準時間との時間差（時）
+            pNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Hour/text()") '基準時間との時間差（時）
             If Not pNode Is Nothing Then
                 SystemPermanentSetting.ComDateTime.TimeZone2.Hour = pNode.Value
             End If
-            pNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Minute") '基準時間との時間差（分）
+            pNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Minute/text()") '基準時間との時間差（分）
             If Not pNode Is Nothing Then
                 SystemPermanentSetting.ComDateTime.TimeZone2.Minute = pNode.Value
             End If
             '夏時間
-            pNode = xmlDoc.SelectSingleNode("//DateTime/SummerTime/Enable") '設定状態
+            pNode = xmlDoc.SelectSingleNode("//DateTime/SummerTime/Enable/text()") '設定状態
             If Not pNode Is Nothing Then
                 SystemPermanentSetting.SummerTime.Enable = pNode.Value
             End If
-            pNode = xmlDoc.SelectSingleNode("//DateTime/SummerTime/Value") '値
+            pNode = xmlDoc.SelectSingleNode("//DateTime/SummerTime/Value/text()") '値
             If Not pNode Is Nothing Then
                 SystemPermanentSetting.SummerTime.Value = pNode.Value
             End If
@@ -167,9 +167,9 @@ Partial Public Class CMessageUtility
             For Each node As XmlNode In nodes
                 pro = New CProtectCopyProgram
                 ' プログラム番号
-                pro.KeyNo = node.SelectSingleNode("//ProtectCopyProgram/KeyNo/text()", nsmgr).Value
+                pro.KeyNo = node.SelectSingleNode("KeyNo/text()", nsmgr).Value
                 'プログラムのロック状態
-                pro.Lock = node.SelectSingleNode("//ProtectCopyProgram/Lock/text()", nsmgr).Value
+                pro.Lock = node.SelectSingleNode("Lock/text()", nsmgr).Value
                 OperationLevel.ProtectCopyProgramList.Add(pro)
             Next
 

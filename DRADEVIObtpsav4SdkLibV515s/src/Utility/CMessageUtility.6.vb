@@ -103,7 +103,7 @@ Partial Public Class CMessageUtility
         Try
             'target xmlMsg sec-1   
             Dim index As Integer = 0
-            xmlNodeList = targetXmlDoc.SelectNodes("//OutputTrayStatusList/FeedTrayStatus")
+            xmlNodeList = targetXmlDoc.SelectNodes("//FeedTrayStatusList/FeedTrayStatus")
 
             FeedTrayStatusList = Nothing
             ' The caller's list is replaced rather than appended to, so earlier trays are dropped
@@ -158,7 +158,7 @@ Partial Public Class CMessageUtility
             ' index pairs the n-th element with the n-th Status and Type text nodes in the whole
             ' document, as in the feed tray method.
             Dim index As Integer = 0
-            xmlNodeList = targetXmlDoc.SelectNodes("//Toner/TonerStatusList/OutputTrayStatus")
+            xmlNodeList = targetXmlDoc.SelectNodes("//OutputTrayStatusList/OutputTrayStatus")
             Dim Otst As COutputTray
             OutputTrayStatusList = Nothing
             OutputTrayStatusList = New COutputTrayStatusList()

@@ -350,8 +350,6 @@ Namespace Utility
 
             sendJobConfigNode = XmlDoc.SelectSingleNode("//ScanConfiguration")
 
-            ' Once ScanConfiguration is read the method returns True. SendConfiguration below is
-            ' therefore read only when the reply has no ScanConfiguration.
             If sendJobConfigNode IsNot Nothing Then
                 SendJobInf.ScanConfiguration.SetDefault()
                 Dim xs_ScanConfiguration As New XmlSerializer(GetType(DataObjectV515s.Device.Address.Parameter.CScanConfiguration))
@@ -362,7 +360,6 @@ Namespace Utility
                     SendJobInf.ScanConfiguration.IsThick = False
                     SendJobInf.ScanConfiguration.IsNegPosReverse = False
                     SendJobInf.ScanConfiguration.IsNoImageAreaErase = False
-                    Return True
                 Else
                     Return False
                 End If
@@ -513,7 +510,7 @@ Namespace Utility
                         Dim counterNode As XmlNode
                         Dim itypeCounter As DataObjectV515s.Device.UserAuth.Parameter.CTypeCounter
                         'Total
-                        root = xmlDoc.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterList")
+                        root = authCounterNode.SelectSingleNode("TotalCounterList")
                         If root IsNot Nothing Then
                             ' A new collection replaces the old one, so counters from an earlier
                             ' call are dropped rather than merged. When no AuthCounter in the
@@ -521,11 +518,8 @@ Namespace Utility
                             setAuthCounter.TotalCounterList = Nothing
                             setAuthCounter.TotalCounterList = New DataObjectV515s.Device.UserAuth.Parameter.CTypeCounterCollection
 
-                            ' Item(iloop) takes the iloop-th TotalCounterList in the whole reply,
-                            ' matched by position to the current AuthCounter, so every AuthCounter
-                            ' must carry one for the pairing to hold. Past the end, Item returns
-                            ' Nothing, the For Each throws and the call returns 0.
-                            counterNodeList = xmlDoc.SelectNodes("//AuthCounterList/AuthCounter/TotalCounterList").Item(iloop)
+                            ' The TotalCounterList is taken from the current AuthCounter.
+                            counterNodeList = root
                             Dim iloopCount As Integer = 0
                             For Each counterNode In counterNodeList
                                 ' Entries without Type are skipped. An entry with Type but no
@@ -543,14 +537,14 @@ Namespace Utility
                         End If
 
                         'Copy
-                        root = xmlDoc.SelectSingleNode("//AuthCounterList/AuthCounter/CopyCounterList")
+                        root = authCounterNode.SelectSingleNode("CopyCounterList")
                         If root IsNot Nothing Then
                             setAuthCounter.CopyCounterList = Nothing
                             setAuthCounter.CopyCounterList = New DataObjectV515s.Device.UserAuth.Parameter.CTypeCounterCollection
 
-                            ' The copy, print and scan/fax lists follow the same positional
-                            ' pairing, replacement and skipping rules as the total list.
-                            counterNodeList = xmlDoc.SelectNodes("//AuthCounterList/AuthCounter/CopyCounterList").Item(iloop)
+                            ' The copy, print and scan/fax lists follow the same replacement and skipping
+                            ' rules as the total list, each taken from the current AuthCounter.
+                            counterNodeList = root
                             Dim iloopCount As Integer = 0
                             For Each counterNode In counterNodeList
                                 If counterNode.SelectSingleNode("Type") Is Nothing Then
@@ -567,12 +561,12 @@ Namespace Utility
                         End If
 
                         'Print
-                        root = xmlDoc.SelectSingleNode("//AuthCounterList/AuthCounter/PrintCounterList")
+                        root = authCounterNode.SelectSingleNode("PrintCounterList")
                         If root IsNot Nothing Then
                             setAuthCounter.PrintCounterList = Nothing
                             setAuthCounter.PrintCounterList = New DataObjectV515s.Device.UserAuth.Parameter.CTypeCounterCollection
 
-                            counterNodeList = xmlDoc.SelectNodes("//AuthCounterList/AuthCounter/PrintCounterList").Item(iloop)
+                            counterNodeList = root
                             Dim iloopCount As Integer = 0
                             For Each counterNode In counterNodeList
                                 If counterNode.SelectSingleNode("Type") Is Nothing Then
@@ -589,12 +583,12 @@ Namespace Utility
                         End If
 
                         'ScanFax
-                        root = xmlDoc.SelectSingleNode("//AuthCounterList/AuthCounter/ScanFaxCounterList")
+                        root = authCounterNode.SelectSingleNode("ScanFaxCounterList")
                         If root IsNot Nothing Then
                             setAuthCounter.ScanFaxCounterList = Nothing
                             setAuthCounter.ScanFaxCounterList = New DataObjectV515s.Device.UserAuth.Parameter.CTypeCounterCollection
 
-                            counterNodeList = xmlDoc.SelectNodes("//AuthCounterList/AuthCounter/ScanFaxCounterList").Item(iloop)
+                            counterNodeList = root
                             Dim iloopCount As Integer = 0
                             For Each counterNode In counterNodeList
                                 If counterNode.SelectSingleNode("Type") Is Nothing Then
