@@ -80,18 +80,13 @@ Namespace Utility
 
                         'Total Counter list
                         With userLst.Item(pos).AuthCounter
-                            xNodeTotalCounterList = response.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterList")
+                            xNodeTotalCounterList = xNodeAuth.SelectSingleNode("TotalCounterList")
                             If (xNodeTotalCounterList IsNot Nothing) Then
                                 ' The user's list is replaced rather than merged, so counters from
-                                ' an earlier call are dropped whenever the reply has this list.
+                                ' an earlier call are dropped whenever this AuthCounter has this list.
                                 .TotalCounterList = Nothing
                                 .TotalCounterList = New CTypeCounterCollection
-                                ' Item(i) takes the i-th TotalCounterList in the whole document,
-                                ' which belongs to the current AuthCounter only when every
-                                ' AuthCounter has one. The check above proves only that some such
-                                ' list exists. If Item(i) is Nothing, the For Each throws and the
-                                ' call returns 0.
-                                xNodeCounter = response.SelectNodes("//AuthCounterList/AuthCounter/TotalCounterList").Item(i)
+                                xNodeCounter = xNodeTotalCounterList
                                 j = 0
                                 For Each xChild As XmlNode In xNodeCounter
                                     ' Children without a Type element are skipped. A child with
@@ -109,11 +104,11 @@ Namespace Utility
                             End If
 
                             'Copy Counter List
-                            xNodeCopyCounterList = response.SelectSingleNode("//AuthCounterList/AuthCounter/CopyCounterList")
+                            xNodeCopyCounterList = xNodeAuth.SelectSingleNode("CopyCounterList")
                             If (xNodeCopyCounterList IsNot Nothing) Then
                                 .CopyCounterList = Nothing
                                 .CopyCounterList = New CTypeCounterCollection
-                                xNodeCounter = response.SelectNodes("//AuthCounterList/AuthCounter/CopyCounterList").Item(i)
+                                xNodeCounter = xNodeCopyCounterList
                                 j = 0
                                 For Each xChild As XmlNode In xNodeCounter
                                     If (xChild.SelectSingleNode("Type") Is Nothing) Then
@@ -129,11 +124,11 @@ Namespace Utility
                             End If
 
                             'Print Counter List
-                            xNodePrintCounterList = response.SelectSingleNode("//AuthCounterList/AuthCounter/PrintCounterList")
+                            xNodePrintCounterList = xNodeAuth.SelectSingleNode("PrintCounterList")
                             If (xNodePrintCounterList IsNot Nothing) Then
                                 .PrintCounterList = Nothing
                                 .PrintCounterList = New CTypeCounterCollection
-                                xNodeCounter = response.SelectNodes("//AuthCounterList/AuthCounter/PrintCounterList").Item(i)
+                                xNodeCounter = xNodePrintCounterList
                                 j = 0
                                 For Each xChild As XmlNode In xNodeCounter
                                     If (xChild.SelectSingleNode("Type") Is Nothing) Then
@@ -149,11 +144,11 @@ Namespace Utility
                             End If
 
                             'ScanFax Counter List
-                            xNodeScanfaxCounterList = response.SelectSingleNode("//AuthCounterList/AuthCounter/ScanFaxCounterList")
+                            xNodeScanfaxCounterList = xNodeAuth.SelectSingleNode("ScanFaxCounterList")
                             If (xNodeScanfaxCounterList IsNot Nothing) Then
                                 .ScanFaxCounterList = Nothing
                                 .ScanFaxCounterList = New CTypeCounterCollection
-                                xNodeCounter = response.SelectNodes("//AuthCounterList/AuthCounter/ScanFaxCounterList").Item(i)
+                                xNodeCounter = xNodeScanfaxCounterList
                                 j = 0
                                 For Each xChild As XmlNode In xNodeCounter
                                     If (xChild.SelectSingleNode("Type") Is Nothing) Then
@@ -169,26 +164,26 @@ Namespace Utility
                             End If
 
                             'Total Counter Data - Nin1TotalRate
-                            xNodeTotalCounterData = response.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/Nin1TotalRate")
+                            xNodeTotalCounterData = xNodeAuth.SelectSingleNode("TotalCounterData/Nin1TotalRate")
                             If Not (xNodeTotalCounterData Is Nothing) Then
                                 ' This assigns into the existing TotalCounterData, so that object
                                 ' must already exist for the user. If it is Nothing, the
                                 ' assignment throws into the Catch.
-                                .TotalCounterData.Nin1TotalRate = xNodeTotalCounterData.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/Nin1TotalRate").InnerText
+                                .TotalCounterData.Nin1TotalRate = xNodeTotalCounterData.InnerText
                             End If
 
                             '(OPTION) Total Counter Data - DuplexTotalRate
-                            xNodeTotalCounterData = response.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/DuplexTotalRate")
+                            xNodeTotalCounterData = xNodeAuth.SelectSingleNode("TotalCounterData/DuplexTotalRate")
                             If Not (xNodeTotalCounterData Is Nothing) Then
-                                .TotalCounterData.DuplexTotalRate = xNodeTotalCounterData.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/DuplexTotalRate").InnerText
+                                .TotalCounterData.DuplexTotalRate = xNodeTotalCounterData.InnerText
                             End If
 
                             'Other Counter List
-                            xNodeOtherCounterList = response.SelectSingleNode("//AuthCounterList/AuthCounter/OtherCounterList")
+                            xNodeOtherCounterList = xNodeAuth.SelectSingleNode("OtherCounterList")
                             If (xNodeOtherCounterList IsNot Nothing) Then
                                 .OtherCounterList = Nothing
                                 .OtherCounterList = New CTypeCounterCollection
-                                xNodeCounter = response.SelectNodes("//AuthCounterList/AuthCounter/OtherCounterList").Item(i)
+                                xNodeCounter = xNodeOtherCounterList
                                 j = 0
                                 For Each xChild As XmlNode In xNodeCounter
                                     If (xChild.SelectSingleNode("Type") Is Nothing) Then
@@ -205,7 +200,7 @@ Namespace Utility
                         End With
                     End If
                     ' i must advance for every AuthCounter, matched or not, because it is the
-                    ' document-order index used with Item(i) for AuthNo and for each counter list.
+                    ' document-order index used with Item(i) for AuthNo.
                     i = i + 1
                 Next
                 ' This counts every AuthCounter in the reply, including ones whose AuthNo was not
@@ -274,11 +269,11 @@ Namespace Utility
                         pos = CType(htTrackList.Item(strTrackID), Integer)
                         'Total Counter list
                         With trackLst.Item(pos).TrackCounter
-                            xNodeTotalCounterList = response.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterList")
+                            xNodeTotalCounterList = xNodeTrack.SelectSingleNode("TotalCounterList")
                             If (xNodeTotalCounterList IsNot Nothing) Then
                                 .TotalCounterList = Nothing
                                 .TotalCounterList = New CTypeCounterCollection
-                                xNodeCounter = response.SelectNodes("//TrackCounterList/TrackCounter/TotalCounterList").Item(i)
+                                xNodeCounter = xNodeTotalCounterList
                                 j = 0
                                 For Each xChild As XmlNode In xNodeCounter
                                     If (xChild.SelectSingleNode("Type") Is Nothing) Then
@@ -294,11 +289,11 @@ Namespace Utility
                             End If
 
                             'Copy Counter List
-                            xNodeCopyCounterList = response.SelectSingleNode("//TrackCounterList/TrackCounter/CopyCounterList")
+                            xNodeCopyCounterList = xNodeTrack.SelectSingleNode("CopyCounterList")
                             If (xNodeCopyCounterList IsNot Nothing) Then
                                 .CopyCounterList = Nothing
                                 .CopyCounterList = New CTypeCounterCollection
-                                xNodeCounter = response.SelectNodes("//TrackCounterList/TrackCounter/CopyCounterList").Item(i)
+                                xNodeCounter = xNodeCopyCounterList
                                 j = 0
                                 For Each xChild As XmlNode In xNodeCounter
                                     If (xChild.SelectSingleNode("Type") Is Nothing) Then
@@ -314,11 +309,11 @@ Namespace Utility
                             End If
 
                             'Print Counter List
-                            xNodePrintCounterList = response.SelectSingleNode("//TrackCounterList/TrackCounter/PrintCounterList")
+                            xNodePrintCounterList = xNodeTrack.SelectSingleNode("PrintCounterList")
                             If (xNodePrintCounterList IsNot Nothing) Then
                                 .PrintCounterList = Nothing
                                 .PrintCounterList = New CTypeCounterCollection
-                                xNodeCounter = response.SelectNodes("//TrackCounterList/TrackCounter/PrintCounterList").Item(i)
+                                xNodeCounter = xNodePrintCounterList
                                 j = 0
                                 For Each xChild As XmlNode In xNodeCounter
                                     If (xChild.SelectSingleNode("Type") Is Nothing) Then
@@ -334,11 +329,11 @@ Namespace Utility
                             End If
 
                             'ScanFax Counter List
-                            xNodeScanfaxCounterList = response.SelectSingleNode("//TrackCounterList/TrackCounter/ScanFaxCounterList")
+                            xNodeScanfaxCounterList = xNodeTrack.SelectSingleNode("ScanFaxCounterList")
                             If (xNodeScanfaxCounterList IsNot Nothing) Then
                                 .ScanFaxCounterList = Nothing
                                 .ScanFaxCounterList = New CTypeCounterCollection
-                                xNodeCounter = response.SelectNodes("//TrackCounterList/TrackCounter/ScanFaxCounterList").Item(i)
+                                xNodeCounter = xNodeScanfaxCounterList
                                 j = 0
                                 For Each xChild As XmlNode In xNodeCounter
                                     If (xChild.SelectSingleNode("Type") Is Nothing) Then
@@ -354,23 +349,23 @@ Namespace Utility
                             End If
 
                             'Total Counter Data - Nin1TotalRate
-                            xNodeTotalCounterData = response.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/Nin1TotalRate")
+                            xNodeTotalCounterData = xNodeTrack.SelectSingleNode("TotalCounterData/Nin1TotalRate")
                             If Not (xNodeTotalCounterData Is Nothing) Then
-                                .TotalCounterData.Nin1TotalRate = xNodeTotalCounterData.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/Nin1TotalRate").InnerText
+                                .TotalCounterData.Nin1TotalRate = xNodeTotalCounterData.InnerText
                             End If
 
                             '(OPTION) Total Counter Data - DuplexTotalRate
-                            xNodeTotalCounterData = response.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/DuplexTotalRate")
+                            xNodeTotalCounterData = xNodeTrack.SelectSingleNode("TotalCounterData/DuplexTotalRate")
                             If Not (xNodeTotalCounterData Is Nothing) Then
-                                .TotalCounterData.DuplexTotalRate = xNodeTotalCounterData.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/DuplexTotalRate").InnerText
+                                .TotalCounterData.DuplexTotalRate = xNodeTotalCounterData.InnerText
                             End If
 
                             'Other Counter List
-                            xNodeOtherTrackCounterList = response.SelectSingleNode("//TrackCounterList/TrackCounter/OtherTrackCounterList")
+                            xNodeOtherTrackCounterList = xNodeTrack.SelectSingleNode("OtherTrackCounterList")
                             If (xNodeOtherTrackCounterList IsNot Nothing) Then
                                 .OtherTrackCounterList = Nothing
                                 .OtherTrackCounterList = New CTypeCounterCollection
-                                xNodeCounter = response.SelectNodes("//TrackCounterList/TrackCounter/OtherTrackCounterList").Item(i)
+                                xNodeCounter = xNodeOtherTrackCounterList
                                 j = 0
                                 For Each xChild As XmlNode In xNodeCounter
                                     If (xChild.SelectSingleNode("Type") Is Nothing) Then

@@ -35,54 +35,54 @@ Partial Public Class CMessageUtility
                 Return False
             End If
 
-            ' This query searches the whole message, not only WebDavSetting. If there is no Enable
+            ' This query searches WebDavSetting only. If there is no Enable
             ' text, .Value raises, the Catch returns False, and nothing has been assigned yet.
-            DeviceNetworkSetting.WebDav.Enable = Document.SelectSingleNode("//Enable/text()").Value
+            DeviceNetworkSetting.WebDav.Enable = node.SelectSingleNode(".//Enable/text()").Value
 
             'Auth
-            DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(Document.SelectSingleNode("//CertificationCharSet/text()"))
-            DeviceNetworkSetting.WebDav.TimeOut = isNullStr(Document.SelectSingleNode("//TimeOut/text()"))
+            DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(node.SelectSingleNode(".//CertificationCharSet/text()"))
+            DeviceNetworkSetting.WebDav.TimeOut = isNullStr(node.SelectSingleNode(".//TimeOut/text()"))
 
             'Proxy
-            If Document.SelectSingleNode("//Proxy/Password/text()") IsNot Nothing Then
+            If node.SelectSingleNode(".//Proxy/Password/text()") IsNot Nothing Then
                 ' Password and PasswordEnable are guarded on their text node, so an empty element
                 ' keeps the previous value. The fields below are guarded on the element, so an
                 ' empty element still passes Nothing to isNullStr.
-                DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(Document.SelectSingleNode("//Proxy/Password/text()"))
+                DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(node.SelectSingleNode(".//Proxy/Password/text()"))
             End If
-            If Document.SelectSingleNode("//Proxy/PasswordEnable/text()") IsNot Nothing Then
-                DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(Document.SelectSingleNode("//Proxy/PasswordEnable/text()"))
+            If node.SelectSingleNode(".//Proxy/PasswordEnable/text()") IsNot Nothing Then
+                DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(node.SelectSingleNode(".//Proxy/PasswordEnable/text()"))
             End If
-            If Document.SelectSingleNode("//Proxy/PortNo") IsNot Nothing Then
-                DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(Document.SelectSingleNode("//Proxy/PortNo/text()"))
+            If node.SelectSingleNode(".//Proxy/PortNo") IsNot Nothing Then
+                DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(node.SelectSingleNode(".//Proxy/PortNo/text()"))
             End If
-            If Document.SelectSingleNode("//Proxy/ServerAddress") IsNot Nothing Then
-                DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(Document.SelectSingleNode("//Proxy/ServerAddress/text()"))
+            If node.SelectSingleNode(".//Proxy/ServerAddress") IsNot Nothing Then
+                DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(node.SelectSingleNode(".//Proxy/ServerAddress/text()"))
             End If
-            If Document.SelectSingleNode("//Proxy/UserName") IsNot Nothing Then
-                DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(Document.SelectSingleNode("//Proxy/UserName/text()"))
+            If node.SelectSingleNode(".//Proxy/UserName") IsNot Nothing Then
+                DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(node.SelectSingleNode(".//Proxy/UserName/text()"))
             End If
 
             'Chunk
-            If Document.SelectSingleNode("//ChunkSend") IsNot Nothing Then
-                DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(Document.SelectSingleNode("//ChunkSend/text()"))
+            If node.SelectSingleNode(".//ChunkSend") IsNot Nothing Then
+                DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(node.SelectSingleNode(".//ChunkSend/text()"))
             End If
 
             'VerificationStrength
-            If Document.SelectSingleNode("//VerificationStrength/ExpirationDate") IsNot Nothing Then
-                DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = isNullStr(Document.SelectSingleNode("//VerificationStrength/ExpirationDate/text()"))
+            If node.SelectSingleNode(".//VerificationStrength/ExpirationDate") IsNot Nothing Then
+                DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = isNullStr(node.SelectSingleNode(".//VerificationStrength/ExpirationDate/text()"))
             End If
-            If Document.SelectSingleNode("//VerificationStrength/CN") IsNot Nothing Then
-                DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(Document.SelectSingleNode("//VerificationStrength/CN/text()"))
+            If node.SelectSingleNode(".//VerificationStrength/CN") IsNot Nothing Then
+                DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(node.SelectSingleNode(".//VerificationStrength/CN/text()"))
             End If
-            If Document.SelectSingleNode("//VerificationStrength/KeyDirections") IsNot Nothing Then
-                DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = isNullStr(Document.SelectSingleNode("//VerificationStrength/KeyDirections/text()"))
+            If node.SelectSingleNode(".//VerificationStrength/KeyDirections") IsNot Nothing Then
+                DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = isNullStr(node.SelectSingleNode(".//VerificationStrength/KeyDirections/text()"))
             End If
-            If Document.SelectSingleNode("//VerificationStrength/Chain") IsNot Nothing Then
-                DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(Document.SelectSingleNode("//VerificationStrength/Chain/text()"))
+            If node.SelectSingleNode(".//VerificationStrength/Chain") IsNot Nothing Then
+                DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(node.SelectSingleNode(".//VerificationStrength/Chain/text()"))
             End If
-            If Document.SelectSingleNode("//VerificationStrength/LapseConfirmation") IsNot Nothing Then
-                DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = isNullStr(Document.SelectSingleNode("//VerificationStrength/LapseConfirmation/text()"))
+            If node.SelectSingleNode(".//VerificationStrength/LapseConfirmation") IsNot Nothing Then
+                DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = isNullStr(node.SelectSingleNode(".//VerificationStrength/LapseConfirmation/text()"))
             End If
 
             ' Optional elements that are absent leave their fields untouched, so earlier values

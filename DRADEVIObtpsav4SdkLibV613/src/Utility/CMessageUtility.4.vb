@@ -96,12 +96,13 @@ Partial Public Class CMessageUtility
                         DNSServerData.IpAddress = isNullStr(elm.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(DNSNamelist))
                         ' Priority is optional. Without its text node, Priority keeps the default
                         ' of the new CDnsServer.
-                        If elm.SelectNodes("//Server/Priority/text()", nsmgr).Item(DNSNamelist) IsNot Nothing Then
-                            DNSServerData.Priority = isNullStr(elm.SelectNodes("//Server/Priority/text()", nsmgr).Item(DNSNamelist))
+                        If elm.SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing Then
+                            DNSServerData.Priority = isNullStr(elm.SelectSingleNode("Priority/text()", nsmgr))
                         End If
                         .DNSServerList.Add(DNSServerData.Copy)
                         DNSNamelist += 1
                     Next
+                    Dim dnsIpv4Count As Integer = DNSNamelist
                     '-----------DNSServerIpv6List設定
                     .DNSIpv6ServerList = Nothing
                     .DNSIpv6ServerList = New DataObjectV613.Device.AdminSetting.Network.Parameter.CDNSIpv6ServerList
@@ -116,7 +117,7 @@ Partial Public Class CMessageUtility
                         .DNSIpv6ServerList.Add(DNSServerData.Copy)
                         DNSNamelist += 1
                     Next
-                    For DNSNamelist = DNSNamelist To 7
+                    For DNSNamelist = dnsIpv4Count To 7
                         DNSServerData = New DataObjectV613.Device.AdminSetting.Network.Parameter.CDnsServer
                         .DNSServerList.Add(DNSServerData.Copy)
                     Next
@@ -382,12 +383,12 @@ Partial Public Class CMessageUtility
                     For Each elm As System.Xml.XmlNode In RetNodeList
                         WinsServerData = New DataObjectV613.Device.AdminSetting.Network.Parameter.CWinsServer
 
-                        ' Same positional lookup as the DNS list: the path starts at the root, and
-                        ' Winsnamelist picks this server's entry.
+                        ' Index and IpAddress use the same positional lookup as the DNS list: the path starts
+                        ' at the root, and Winsnamelist picks this server's entry.
                         WinsServerData.Index = isNullStr(elm.SelectNodes("//Server/Index/text()", nsmgr).Item(Winsnamelist))
                         WinsServerData.IpAddress = isNullStr(elm.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(Winsnamelist))
-                        If elm.SelectNodes("//Server/Priority/text()", nsmgr).Item(Winsnamelist) IsNot Nothing Then
-                            WinsServerData.Priority = isNullStr(elm.SelectNodes("//Server/Priority/text()", nsmgr).Item(Winsnamelist))
+                        If elm.SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing Then
+                            WinsServerData.Priority = isNullStr(elm.SelectSingleNode("Priority/text()", nsmgr))
                         End If
                         .WinsServerList.Add(WinsServerData.Copy)
                         Winsnamelist += 1

@@ -292,31 +292,31 @@ Namespace Utility
 
         xmlNode = doc.SelectSingleNode("//Panel/FaxDisplay")
         If xmlNode IsNot Nothing Then
-          xmlNode = doc.SelectSingleNode("//Panel/FaxDisplay/AddressType")
+          xmlNode = doc.SelectSingleNode("//Panel/FaxDisplay/AddressType/text()")
           If xmlNode IsNot Nothing Then
             Panel.FaxDisplay.AddressType = xmlNode.Value
           End If
-          xmlNode = doc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay")
+          xmlNode = doc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay/text()")
           If xmlNode IsNot Nothing Then
             Panel.FaxDisplay.AutoChangeReceiveDisplay = xmlNode.Value
           End If
-          xmlNode = doc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay")
+          xmlNode = doc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay/text()")
           If xmlNode IsNot Nothing Then
             Panel.FaxDisplay.AutoChangeSendDisplay = xmlNode.Value
           End If
-          xmlNode = doc.SelectSingleNode("//Panel/FaxDisplay/Display")
+          xmlNode = doc.SelectSingleNode("//Panel/FaxDisplay/Display/text()")
           If xmlNode IsNot Nothing Then
             Panel.FaxDisplay.Display = xmlNode.Value
           End If
-          xmlNode = doc.SelectSingleNode("//Panel/FaxDisplay/Page")
+          xmlNode = doc.SelectSingleNode("//Panel/FaxDisplay/Page/text()")
           If xmlNode IsNot Nothing Then
             Panel.FaxDisplay.Page = xmlNode.Value
           End If
-          xmlNode = doc.SelectSingleNode("//Panel/FaxDisplay/SearchKey")
+          xmlNode = doc.SelectSingleNode("//Panel/FaxDisplay/SearchKey/text()")
           If xmlNode IsNot Nothing Then
             Panel.FaxDisplay.SearchKey = xmlNode.Value
           End If
-          xmlNode = doc.SelectSingleNode("//Panel/FaxDisplay/WellUse")
+          xmlNode = doc.SelectSingleNode("//Panel/FaxDisplay/WellUse/text()")
           If xmlNode IsNot Nothing Then
             Panel.FaxDisplay.WellUse = xmlNode.Value
           End If
@@ -324,15 +324,15 @@ Namespace Utility
 
         xmlNode = doc.SelectSingleNode("//Panel/InitialMode")
         If xmlNode IsNot Nothing Then
-          xmlNode = doc.SelectSingleNode("//Panel/InitialMode/Copy")
+          xmlNode = doc.SelectSingleNode("//Panel/InitialMode/Copy/text()")
           If xmlNode IsNot Nothing Then
             Panel.InitialMode.CopyInfo = xmlNode.Value
           End If
-          xmlNode = doc.SelectSingleNode("//Panel/InitialMode/Fax")
+          xmlNode = doc.SelectSingleNode("//Panel/InitialMode/Fax/text()")
           If xmlNode IsNot Nothing Then
             Panel.InitialMode.Fax = xmlNode.Value
           End If
-          xmlNode = doc.SelectSingleNode("//Panel/InitialMode/Scan")
+          xmlNode = doc.SelectSingleNode("//Panel/InitialMode/Scan/text()")
           If xmlNode IsNot Nothing Then
             Panel.InitialMode.Scan = xmlNode.Value
           End If
@@ -340,15 +340,15 @@ Namespace Utility
 
         xmlNode = doc.SelectSingleNode("//Panel/NextJobReset")
         If xmlNode IsNot Nothing Then
-          xmlNode = doc.SelectSingleNode("//Panel/NextJobReset/Direction")
+          xmlNode = doc.SelectSingleNode("//Panel/NextJobReset/Direction/text()")
           If xmlNode IsNot Nothing Then
             Panel.NextJobReset.Direction = xmlNode.Value
           End If
-          xmlNode = doc.SelectSingleNode("//Panel/NextJobReset/Send")
+          xmlNode = doc.SelectSingleNode("//Panel/NextJobReset/Send/text()")
           If xmlNode IsNot Nothing Then
             Panel.NextJobReset.Send = xmlNode.Value
           End If
-          xmlNode = doc.SelectSingleNode("//Panel/NextJobReset/Staple")
+          xmlNode = doc.SelectSingleNode("//Panel/NextJobReset/Staple/text()")
           If xmlNode IsNot Nothing Then
             Panel.NextJobReset.Staple = xmlNode.Value
           End If
@@ -356,23 +356,23 @@ Namespace Utility
 
         xmlNode = doc.SelectSingleNode("//Panel/ScanDisplay")
         If xmlNode IsNot Nothing Then
-          xmlNode = doc.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay")
+          xmlNode = doc.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay/text()")
           If xmlNode IsNot Nothing Then
             Panel.ScanDisplay.AddressTypeDisplay = xmlNode.Value
           End If
-          xmlNode = doc.SelectSingleNode("//Panel/ScanDisplay/Display")
+          xmlNode = doc.SelectSingleNode("//Panel/ScanDisplay/Display/text()")
           If xmlNode IsNot Nothing Then
             Panel.ScanDisplay.Display = xmlNode.Value
           End If
-          xmlNode = doc.SelectSingleNode("//Panel/ScanDisplay/Page")
+          xmlNode = doc.SelectSingleNode("//Panel/ScanDisplay/Page/text()")
           If xmlNode IsNot Nothing Then
             Panel.ScanDisplay.Page = xmlNode.Value
           End If
-          xmlNode = doc.SelectSingleNode("//Panel/ScanDisplay/SearchKey")
+          xmlNode = doc.SelectSingleNode("//Panel/ScanDisplay/SearchKey/text()")
           If xmlNode IsNot Nothing Then
             Panel.ScanDisplay.SearchKey = xmlNode.Value
           End If
-          xmlNode = doc.SelectSingleNode("//Panel/ScanDisplay/WellUse")
+          xmlNode = doc.SelectSingleNode("//Panel/ScanDisplay/WellUse/text()")
           If xmlNode IsNot Nothing Then
             Panel.ScanDisplay.WellUse = xmlNode.Value
           End If
@@ -380,15 +380,15 @@ Namespace Utility
 
         xmlNode = doc.SelectSingleNode("//Panel/SystemAutoReset")
         If xmlNode IsNot Nothing Then
-          xmlNode = doc.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo")
+          xmlNode = doc.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo/text()")
           If xmlNode IsNot Nothing Then
             Panel.SystemAutoReset.DefaultInfo = xmlNode.Value
           End If
-          xmlNode = doc.SelectSingleNode("//Panel/SystemAutoReset/Enable")
+          xmlNode = doc.SelectSingleNode("//Panel/SystemAutoReset/Enable/text()")
           If xmlNode IsNot Nothing Then
             Panel.SystemAutoReset.Enable = xmlNode.Value
           End If
-          xmlNode = doc.SelectSingleNode("//Panel/SystemAutoReset/Time")
+          xmlNode = doc.SelectSingleNode("//Panel/SystemAutoReset/Time/text()")
           If xmlNode IsNot Nothing Then
             Panel.SystemAutoReset.Time = xmlNode.Value
           End If
@@ -467,9 +467,16 @@ Namespace Utility
         'node
         If listNode IsNot Nothing Then
           ' The SoftKeySetting object is replaced before the list is filled, so the list holds
-          ' only the Softkey entries of this message.
+          ' only the Softkey entries of this message; the values read above are kept.
+          Dim oldSoftKeySetting As DataObjectV613.Device.AdminSetting.Permanent.Parameter.CSoftKeySetting = Panel.SoftKeySetting
           Panel.SoftKeySetting = Nothing
           Panel.SoftKeySetting = New DataObjectV613.Device.AdminSetting.Permanent.Parameter.CSoftKeySetting()
+          If oldSoftKeySetting IsNot Nothing Then
+              Panel.SoftKeySetting.SlideMenu = oldSoftKeySetting.SlideMenu
+              Panel.SoftKeySetting.Tenkey = oldSoftKeySetting.Tenkey
+              Panel.SoftKeySetting.ZoomDisplay = oldSoftKeySetting.ZoomDisplay
+              Panel.SoftKeySetting.SlideMenuTheme = oldSoftKeySetting.SlideMenuTheme
+          End If
 
           ' The path selects only Softkey elements, so the cast to XmlElement holds for every
           ' item.
@@ -753,24 +760,20 @@ Namespace Utility
         GroupAffiliationAppList = New DataObjectV613.Device.AdminSetting.Permanent.CGroupAffiliationAppList()
         For Each node In xmlNodes
           groupAffiliationApp = New DataObjectV613.Device.AdminSetting.Permanent.Parameter.CGroupAffiliationApp()
-          ' When a child is missing from the last elements, it is skipped because Item past the
-          ' end returns Nothing. When a child is missing from an earlier GroupAffiliationApp,
-          ' every later match shifts by one position.
-          xmlNode = node.SelectNodes("//GroupAffiliationApp/AppId", xmlnsManager).Item(iIntervalCount)
+          ' A child missing from this GroupAffiliationApp, or empty, is skipped.
+          xmlNode = node.SelectSingleNode("AppId/text()", xmlnsManager)
           If xmlNode IsNot Nothing Then
-            ' An element that exists but is empty has no text node. The text() list is then
-            ' shorter than the element list, so this .Value can throw and end in False.
-            groupAffiliationApp.AppId = node.SelectNodes("//GroupAffiliationApp/AppId/text()", xmlnsManager).Item(iIntervalCount).Value
+            groupAffiliationApp.AppId = node.SelectSingleNode("AppId/text()", xmlnsManager).Value
           End If
 
-          xmlNode = node.SelectNodes("//GroupAffiliationApp/AppName", xmlnsManager).Item(iIntervalCount)
+          xmlNode = node.SelectSingleNode("AppName/text()", xmlnsManager)
           If xmlNode IsNot Nothing Then
-            groupAffiliationApp.AppName = node.SelectNodes("//GroupAffiliationApp/AppName/text()", xmlnsManager).Item(iIntervalCount).Value
+            groupAffiliationApp.AppName = node.SelectSingleNode("AppName/text()", xmlnsManager).Value
           End If
 
-          xmlNode = node.SelectNodes("//GroupAffiliationApp/AppGroupIndex", xmlnsManager).Item(iIntervalCount)
+          xmlNode = node.SelectSingleNode("AppGroupIndex/text()", xmlnsManager)
           If xmlNode IsNot Nothing Then
-            groupAffiliationApp.AppGroupIndex = node.SelectNodes("//GroupAffiliationApp/AppGroupIndex/text()", xmlnsManager).Item(iIntervalCount).Value
+            groupAffiliationApp.AppGroupIndex = node.SelectSingleNode("AppGroupIndex/text()", xmlnsManager).Value
           End If
 
           GroupAffiliationAppList.Add(groupAffiliationApp)

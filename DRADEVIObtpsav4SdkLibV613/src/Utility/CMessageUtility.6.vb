@@ -280,57 +280,57 @@ Namespace Utility
                 If xmlNode Is Nothing Then Return False
 
                 '画面情報生成
-                xmlNode = xmlDocument.SelectSingleNode("//DateTime/Time/Year")
+                xmlNode = xmlDocument.SelectSingleNode("//DateTime/Time/Year/text()")
                 If xmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Year = xmlNode.Value
                 End If
 
-                xmlNode = xmlDocument.SelectSingleNode("//DateTime/Time/Month")
+                xmlNode = xmlDocument.SelectSingleNode("//DateTime/Time/Month/text()")
                 If xmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Month = xmlNode.Value
                 End If
 
-                xmlNode = xmlDocument.SelectSingleNode("//DateTime/Time/Day")
+                xmlNode = xmlDocument.SelectSingleNode("//DateTime/Time/Day/text()")
                 If xmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Day = xmlNode.Value
                 End If
 
-                xmlNode = xmlDocument.SelectSingleNode("//DateTime/Time/Hour")
+                xmlNode = xmlDocument.SelectSingleNode("//DateTime/Time/Hour/text()")
                 If xmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Hour = xmlNode.Value
                 End If
 
-                xmlNode = xmlDocument.SelectSingleNode("//DateTime/Time/Minute")
+                xmlNode = xmlDocument.SelectSingleNode("//DateTime/Time/Minute/text()")
                 If xmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Minute = xmlNode.Value
                 End If
 
-                xmlNode = xmlDocument.SelectSingleNode("//DateTime/Time/TimeZone2/Enable")
+                xmlNode = xmlDocument.SelectSingleNode("//DateTime/Time/TimeZone2/Enable/text()")
                 If xmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Enable = xmlNode.Value
                 End If
 
-                xmlNode = xmlDocument.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection")
+                xmlNode = xmlDocument.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection/text()")
                 If xmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.GmtDirection = xmlNode.Value
                 End If
 
-                xmlNode = xmlDocument.SelectSingleNode("//DateTime/Time/TimeZone2/Hour")
+                xmlNode = xmlDocument.SelectSingleNode("//DateTime/Time/TimeZone2/Hour/text()")
                 If xmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Hour = xmlNode.Value
                 End If
 
-                xmlNode = xmlDocument.SelectSingleNode("//DateTime/Time/TimeZone2/Minute")
+                xmlNode = xmlDocument.SelectSingleNode("//DateTime/Time/TimeZone2/Minute/text()")
                 If xmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Minute = xmlNode.Value
                 End If
 
-                xmlNode = xmlDocument.SelectSingleNode("//DateTime/SummerTime/Enable")
+                xmlNode = xmlDocument.SelectSingleNode("//DateTime/SummerTime/Enable/text()")
                 If xmlNode IsNot Nothing Then
                     SystemPermanentSetting.SummerTime.Enable = xmlNode.Value
                 End If
 
-                xmlNode = xmlDocument.SelectSingleNode("//DateTime/SummerTime/Value")
+                xmlNode = xmlDocument.SelectSingleNode("//DateTime/SummerTime/Value/text()")
                 If xmlNode IsNot Nothing Then
                     SystemPermanentSetting.SummerTime.Value = xmlNode.Value
                 End If

@@ -227,7 +227,7 @@ Namespace Utility
                 Dim nodelist As XmlNodeList
                 Dim FeedTrayStatus As CFeedTrayStatus
                 Dim cnt As Integer = 0
-                nodelist = doc.SelectNodes("//OutputTrayStatusList/FeedTrayStatus")
+                nodelist = doc.SelectNodes("//FeedTrayStatusList/FeedTrayStatus")
                 FeedTrayStatusList = Nothing
                 FeedTrayStatusList = New CFeedTrayStatusList
                 For Each xn As XmlNode In nodelist
@@ -272,7 +272,7 @@ Namespace Utility
                 Dim nodelist As XmlNodeList
                 Dim outputTrayStatus As COutputTray
                 Dim cnt As Integer = 0
-                nodelist = doc.SelectNodes("//Toner/TonerStatusList/OutputTrayStatus")
+                nodelist = doc.SelectNodes("//OutputTrayStatusList/OutputTrayStatus")
                 OutputTrayStatusList = Nothing
                 OutputTrayStatusList = New COutputTrayStatusList
                 For Each xn As XmlNode In nodelist

@@ -761,9 +761,6 @@ Namespace Utility
                     SendJobInf.ScanConfiguration.IsThick = False
                     SendJobInf.ScanConfiguration.IsNegPosReverse = False
                     SendJobInf.ScanConfiguration.IsNoImageAreaErase = False
-                    ' A ScanConfiguration ends the parse with True, so SendConfiguration is read
-                    ' only when the reply has no ScanConfiguration.
-                    Return True
                 Else
                     Return False
                 End If
