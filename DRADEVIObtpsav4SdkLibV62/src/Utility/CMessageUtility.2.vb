@@ -726,59 +726,57 @@ Namespace Utility
                     Return False
                 Else
 
-                    ' Enable is searched across the whole message, not under WebDavSetting, so the
-                    ' first Enable element in document order is taken. An empty one throws and
-                    ' returns False.
-                    DeviceNetworkSetting.WebDav.Enable = xmlDoc.SelectSingleNode("//Enable/text()").Value
+                    ' Enable is read under WebDavSetting only. An empty one throws and returns False.
+                    DeviceNetworkSetting.WebDav.Enable = xmlModeNod.SelectSingleNode(".//Enable/text()").Value
                 End If
 
                 ' These two are written whether or not their elements exist. isNullStr receives
                 ' Nothing when they are absent.
-                DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(xmlDoc.SelectSingleNode("//CertificationCharSet/text()"))
-                DeviceNetworkSetting.WebDav.TimeOut = isNullStr(xmlDoc.SelectSingleNode("//TimeOut/text()"))
+                DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(xmlModeNod.SelectSingleNode(".//CertificationCharSet/text()"))
+                DeviceNetworkSetting.WebDav.TimeOut = isNullStr(xmlModeNod.SelectSingleNode(".//TimeOut/text()"))
 
                 ' Proxy/Password
-                If xmlDoc.SelectSingleNode("//Proxy/Password/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(xmlDoc.SelectSingleNode("//Proxy/Password/text()"))
+                If xmlModeNod.SelectSingleNode(".//Proxy/Password/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(xmlModeNod.SelectSingleNode(".//Proxy/Password/text()"))
                 End If
                 ' Proxy/PasswordEnable
-                If xmlDoc.SelectSingleNode("//Proxy/PasswordEnable/text()") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(xmlDoc.SelectSingleNode("//Proxy/PasswordEnable/text()"))
+                If xmlModeNod.SelectSingleNode(".//Proxy/PasswordEnable/text()") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(xmlModeNod.SelectSingleNode(".//Proxy/PasswordEnable/text()"))
                 End If
                 ' PortNo
-                If xmlDoc.SelectSingleNode("//Proxy/PortNo") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(xmlDoc.SelectSingleNode("//Proxy/PortNo/text()"))
+                If xmlModeNod.SelectSingleNode(".//Proxy/PortNo") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(xmlModeNod.SelectSingleNode(".//Proxy/PortNo/text()"))
                 End If
                 ' Proxy/ServerAddress
-                If xmlDoc.SelectSingleNode("//Proxy/ServerAddress") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(xmlDoc.SelectSingleNode("//Proxy/ServerAddress/text()"))
+                If xmlModeNod.SelectSingleNode(".//Proxy/ServerAddress") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(xmlModeNod.SelectSingleNode(".//Proxy/ServerAddress/text()"))
                 End If
                 ' Proxy/UserName
-                If xmlDoc.SelectSingleNode("//Proxy/UserName") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(xmlDoc.SelectSingleNode("//Proxy/UserName/text()"))
+                If xmlModeNod.SelectSingleNode(".//Proxy/UserName") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(xmlModeNod.SelectSingleNode(".//Proxy/UserName/text()"))
                 End If
 
 
                 'Ver 3.8 Mod 2008.02.14　装置詳細：全体レイアウトの不具合
-                If xmlDoc.SelectSingleNode("//ChunkSend") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(xmlDoc.SelectSingleNode("//ChunkSend/text()"))
+                If xmlModeNod.SelectSingleNode(".//ChunkSend") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(xmlModeNod.SelectSingleNode(".//ChunkSend/text()"))
                 End If
                 '----------------------------------------------
 
-                If xmlDoc.SelectSingleNode("//VerificationStrength/ExpirationDate") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/ExpirationDate/text()"))
+                If xmlModeNod.SelectSingleNode(".//VerificationStrength/ExpirationDate") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = isNullStr(xmlModeNod.SelectSingleNode(".//VerificationStrength/ExpirationDate/text()"))
                 End If
-                If xmlDoc.SelectSingleNode("//VerificationStrength/CN") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/CN/text()"))
+                If xmlModeNod.SelectSingleNode(".//VerificationStrength/CN") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(xmlModeNod.SelectSingleNode(".//VerificationStrength/CN/text()"))
                 End If
-                If xmlDoc.SelectSingleNode("//VerificationStrength/KeyDirections") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/KeyDirections/text()"))
+                If xmlModeNod.SelectSingleNode(".//VerificationStrength/KeyDirections") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = isNullStr(xmlModeNod.SelectSingleNode(".//VerificationStrength/KeyDirections/text()"))
                 End If
-                If xmlDoc.SelectSingleNode("//VerificationStrength/Chain") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/Chain/text()"))
+                If xmlModeNod.SelectSingleNode(".//VerificationStrength/Chain") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(xmlModeNod.SelectSingleNode(".//VerificationStrength/Chain/text()"))
                 End If
-                If xmlDoc.SelectSingleNode("//VerificationStrength/LapseConfirmation") IsNot Nothing Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/LapseConfirmation/text()"))
+                If xmlModeNod.SelectSingleNode(".//VerificationStrength/LapseConfirmation") IsNot Nothing Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = isNullStr(xmlModeNod.SelectSingleNode(".//VerificationStrength/LapseConfirmation/text()"))
                 End If
 
 

@@ -681,16 +681,16 @@ Namespace Utility
               'Set the "CDnsServer" data
               DNSServer.Index = isNullStr(node.SelectNodes("//Server/Index/text()", ns).Item(intCount))
               DNSServer.IpAddress = isNullStr(node.SelectNodes("//Server/IpAddress/text()", ns).Item(intCount))
-              ' XmlNodeList.Item returns Nothing for a position past the end, so a Server without
-              ' Priority keeps the value a new CDnsServer starts with.
-              If node.SelectNodes("//Server/Priority/text()", ns).Item(intCount) IsNot Nothing Then
-                DNSServer.Priority = isNullStr(node.SelectNodes("//Server/Priority/text()", ns).Item(intCount))
+              ' A Server without Priority text keeps the value a new CDnsServer starts with.
+              If node.SelectSingleNode("Priority/text()", ns) IsNot Nothing Then
+                DNSServer.Priority = isNullStr(node.SelectSingleNode("Priority/text()", ns))
               End If
               .DNSServerList.Add(DNSServer.Copy)
-              ' intCount tracks the position of the current Server node for the Item lookups
-              ' above.
+              ' intCount tracks the position of the current Server node for the Index and
+              ' IpAddress lookups above.
               intCount += 1
             Next
+            Dim dnsIpv4Count As Integer = intCount
 
             'Set initial value of IPV6 DNS Server list 
             .DNSIpv6ServerList = Nothing
@@ -709,7 +709,7 @@ Namespace Utility
               .DNSIpv6ServerList.Add(DNSServer.Copy)
               intCount += 1
             Next
-            For intCount = intCount To 7
+            For intCount = dnsIpv4Count To 7
               DNSServer = New Parameter.CDnsServer
               .DNSServerList.Add(DNSServer.Copy)
             Next

@@ -238,8 +238,8 @@ Namespace Utility
                             winsServer = New DataObjectV62.Device.AdminSetting.Network.Parameter.CWinsServer
                             winsServer.Index = isNullStr(serverNode.SelectNodes("//Server/Index/text()", ns).Item(item))
                             winsServer.IpAddress = isNullStr(serverNode.SelectNodes("//Server/IpAddress/text()", ns).Item(item))
-                            If serverNode.SelectNodes("//Server/Priority/text()", ns).Item(item) IsNot Nothing Then
-                                winsServer.Priority = isNullStr(serverNode.SelectNodes("//Server/Priority/text()", ns).Item(item))
+                            If serverNode.SelectSingleNode("Priority/text()", ns) IsNot Nothing Then
+                                winsServer.Priority = isNullStr(serverNode.SelectSingleNode("Priority/text()", ns))
                             End If
                             .WinsServerList.Add(winsServer.Copy)
                             item = item + 1

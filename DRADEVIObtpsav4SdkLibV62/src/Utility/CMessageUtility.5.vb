@@ -74,37 +74,37 @@ Namespace Utility
                 xnode = xmldoc.SelectSingleNode("//Panel/FaxDisplay")
                 If Not xnode Is Nothing Then
 
-                    xnode = xmldoc.SelectSingleNode("//Panel/FaxDisplay/AddressType")
+                    xnode = xmldoc.SelectSingleNode("//Panel/FaxDisplay/AddressType/text()")
                     If Not xnode Is Nothing Then
                         Panel.FaxDisplay.AddressType = xnode.Value
                     End If
 
-                    xnode = xmldoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay")
+                    xnode = xmldoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay/text()")
                     If Not xnode Is Nothing Then
                         Panel.FaxDisplay.AutoChangeReceiveDisplay = xnode.Value
                     End If
 
-                    xnode = xmldoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay")
+                    xnode = xmldoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay/text()")
                     If Not xnode Is Nothing Then
                         Panel.FaxDisplay.AutoChangeSendDisplay = xnode.Value
                     End If
 
-                    xnode = xmldoc.SelectSingleNode("//Panel/FaxDisplay/Display")
+                    xnode = xmldoc.SelectSingleNode("//Panel/FaxDisplay/Display/text()")
                     If Not xnode Is Nothing Then
                         Panel.FaxDisplay.Display = xnode.Value
                     End If
 
-                    xnode = xmldoc.SelectSingleNode("//Panel/FaxDisplay/Page")
+                    xnode = xmldoc.SelectSingleNode("//Panel/FaxDisplay/Page/text()")
                     If Not xnode Is Nothing Then
                         Panel.FaxDisplay.Page = xnode.Value
                     End If
 
-                    xnode = xmldoc.SelectSingleNode("//Panel/FaxDisplay/SearchKey")
+                    xnode = xmldoc.SelectSingleNode("//Panel/FaxDisplay/SearchKey/text()")
                     If Not xnode Is Nothing Then
                         Panel.FaxDisplay.SearchKey = xnode.Value
                     End If
 
-                    xnode = xmldoc.SelectSingleNode("//Panel/FaxDisplay/WellUse")
+                    xnode = xmldoc.SelectSingleNode("//Panel/FaxDisplay/WellUse/text()")
                     If Not xnode Is Nothing Then
                         Panel.FaxDisplay.WellUse = xnode.Value
                     End If
@@ -113,17 +113,17 @@ Namespace Utility
                 xnode = xmldoc.SelectSingleNode("//Panel/InitialMode")
                 If Not xnode Is Nothing Then
 
-                    xnode = xmldoc.SelectSingleNode("//Panel/InitialMode/Copy")
+                    xnode = xmldoc.SelectSingleNode("//Panel/InitialMode/Copy/text()")
                     If Not xnode Is Nothing Then
                         Panel.InitialMode.CopyInfo = xnode.Value
                     End If
 
-                    xnode = xmldoc.SelectSingleNode("//Panel/InitialMode/Fax")
+                    xnode = xmldoc.SelectSingleNode("//Panel/InitialMode/Fax/text()")
                     If Not xnode Is Nothing Then
                         Panel.InitialMode.Fax = xnode.Value
                     End If
 
-                    xnode = xmldoc.SelectSingleNode("//Panel/InitialMode/Scan")
+                    xnode = xmldoc.SelectSingleNode("//Panel/InitialMode/Scan/text()")
                     If Not xnode Is Nothing Then
                         Panel.InitialMode.Scan = xnode.Value
                     End If
@@ -132,17 +132,17 @@ Namespace Utility
                 xnode = xmldoc.SelectSingleNode("//Panel/NextJobReset")
                 If Not xnode Is Nothing Then
 
-                    xnode = xmldoc.SelectSingleNode("//Panel/NextJobReset/Direction")
+                    xnode = xmldoc.SelectSingleNode("//Panel/NextJobReset/Direction/text()")
                     If Not xnode Is Nothing Then
                         Panel.NextJobReset.Direction = xnode.Value
                     End If
 
-                    xnode = xmldoc.SelectSingleNode("//Panel/NextJobReset/Send")
+                    xnode = xmldoc.SelectSingleNode("//Panel/NextJobReset/Send/text()")
                     If Not xnode Is Nothing Then
                         Panel.NextJobReset.Send = xnode.Value
                     End If
 
-                    xnode = xmldoc.SelectSingleNode("//Panel/NextJobReset/Staple")
+                    xnode = xmldoc.SelectSingleNode("//Panel/NextJobReset/Staple/text()")
                     If Not xnode Is Nothing Then
                         Panel.NextJobReset.Staple = xnode.Value
                     End If
@@ -151,27 +151,27 @@ Namespace Utility
                 xnode = xmldoc.SelectSingleNode("//Panel/ScanDisplay")
                 If Not xnode Is Nothing Then
 
-                    xnode = xmldoc.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay")
+                    xnode = xmldoc.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay/text()")
                     If Not xnode Is Nothing Then
                         Panel.ScanDisplay.AddressTypeDisplay = xnode.Value
                     End If
 
-                    xnode = xmldoc.SelectSingleNode("//Panel/ScanDisplay/Display")
+                    xnode = xmldoc.SelectSingleNode("//Panel/ScanDisplay/Display/text()")
                     If Not xnode Is Nothing Then
                         Panel.ScanDisplay.Display = xnode.Value
                     End If
 
-                    xnode = xmldoc.SelectSingleNode("//Panel/ScanDisplay/Page")
+                    xnode = xmldoc.SelectSingleNode("//Panel/ScanDisplay/Page/text()")
                     If Not xnode Is Nothing Then
                         Panel.ScanDisplay.Page = xnode.Value
                     End If
 
-                    xnode = xmldoc.SelectSingleNode("//Panel/ScanDisplay/SearchKey")
+                    xnode = xmldoc.SelectSingleNode("//Panel/ScanDisplay/SearchKey/text()")
                     If Not xnode Is Nothing Then
                         Panel.ScanDisplay.SearchKey = xnode.Value
                     End If
 
-                    xnode = xmldoc.SelectSingleNode("//Panel/ScanDisplay/WellUse")
+                    xnode = xmldoc.SelectSingleNode("//Panel/ScanDisplay/WellUse/text()")
                     If Not xnode Is Nothing Then
                         Panel.ScanDisplay.WellUse = xnode.Value
                     End If
@@ -180,17 +180,17 @@ Namespace Utility
                 xnode = xmldoc.SelectSingleNode("//Panel/SystemAutoReset")
                 If Not xnode Is Nothing Then
 
-                    xnode = xmldoc.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo")
+                    xnode = xmldoc.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo/text()")
                     If Not xnode Is Nothing Then
                         Panel.SystemAutoReset.DefaultInfo = xnode.Value
                     End If
 
-                    xnode = xmldoc.SelectSingleNode("//Panel/SystemAutoReset/Enable")
+                    xnode = xmldoc.SelectSingleNode("//Panel/SystemAutoReset/Enable/text()")
                     If Not xnode Is Nothing Then
                         Panel.SystemAutoReset.Enable = xnode.Value
                     End If
 
-                    xnode = xmldoc.SelectSingleNode("//Panel/SystemAutoReset/Time")
+                    xnode = xmldoc.SelectSingleNode("//Panel/SystemAutoReset/Time/text()")
                     If Not xnode Is Nothing Then
                         Panel.SystemAutoReset.Time = xnode.Value
                     End If
@@ -263,8 +263,15 @@ Namespace Utility
                 End If
                 Dim softkey As XmlNodeList = xmldoc.SelectNodes("//SoftKeySetting/SoftkeyList/Softkey")
                 If Not softkey Is Nothing Then
+                    Dim oldSoftKeySetting As Device.AdminSetting.Permanent.Parameter.CSoftKeySetting = Panel.SoftKeySetting
                     Panel.SoftKeySetting = Nothing
                     Panel.SoftKeySetting = New Device.AdminSetting.Permanent.Parameter.CSoftKeySetting
+                    If oldSoftKeySetting IsNot Nothing Then
+                        Panel.SoftKeySetting.SlideMenu = oldSoftKeySetting.SlideMenu
+                        Panel.SoftKeySetting.Tenkey = oldSoftKeySetting.Tenkey
+                        Panel.SoftKeySetting.ZoomDisplay = oldSoftKeySetting.ZoomDisplay
+                        Panel.SoftKeySetting.SlideMenuTheme = oldSoftKeySetting.SlideMenuTheme
+                    End If
                     For Each xNodeSoftkey As XmlElement In softkey
                         If Not xNodeSoftkey Is Nothing Then
                             ac = New Device.AdminSetting.Permanent.Parameter.CSoftKey
@@ -520,23 +527,19 @@ Namespace Utility
                 GroupAffiliationAppList = New Device.AdminSetting.Permanent.CGroupAffiliationAppList
                 For Each GroupAffiliationAppNode As XmlNode In targetNode
                     GroupAffiliationApp = New Device.AdminSetting.Permanent.Parameter.CGroupAffiliationApp
-                    ' The guard looks at the countNum-th AppId element, but the value comes from
-                    ' the countNum-th AppId text node, both counted across the whole document. The
-                    ' two line up only when every entry has an AppId with text. If an entry has
-                    ' none, later entries take their neighbour's value. When the text list is
-                    ' shorter than the element list, Value on the missing item throws and the call
-                    ' returns False.
-                    targetNode_Add = GroupAffiliationAppNode.SelectNodes("//GroupAffiliationApp/AppId", xnManager).Item(countNum)
+                    ' Each child is read from this GroupAffiliationApp; a missing or empty one leaves the
+                    ' field at the value it got from New.
+                    targetNode_Add = GroupAffiliationAppNode.SelectSingleNode("AppId/text()", xnManager)
                     If targetNode_Add IsNot Nothing Then
-                        GroupAffiliationApp.AppId = GroupAffiliationAppNode.SelectNodes("//GroupAffiliationApp/AppId/text()", xnManager).Item(countNum).Value
+                        GroupAffiliationApp.AppId = GroupAffiliationAppNode.SelectSingleNode("AppId/text()", xnManager).Value
                     End If
-                    targetNode_Add = GroupAffiliationAppNode.SelectNodes("//GroupAffiliationApp/AppName", xnManager).Item(countNum)
+                    targetNode_Add = GroupAffiliationAppNode.SelectSingleNode("AppName/text()", xnManager)
                     If targetNode_Add IsNot Nothing Then
-                        GroupAffiliationApp.AppName = GroupAffiliationAppNode.SelectNodes("//GroupAffiliationApp/AppName/text()", xnManager).Item(countNum).Value
+                        GroupAffiliationApp.AppName = GroupAffiliationAppNode.SelectSingleNode("AppName/text()", xnManager).Value
                     End If
-                    targetNode_Add = GroupAffiliationAppNode.SelectNodes("//GroupAffiliationApp/AppGroupIndex", xnManager).Item(countNum)
+                    targetNode_Add = GroupAffiliationAppNode.SelectSingleNode("AppGroupIndex/text()", xnManager)
                     If targetNode_Add IsNot Nothing Then
-                        GroupAffiliationApp.AppGroupIndex = GroupAffiliationAppNode.SelectNodes("//GroupAffiliationApp/AppGroupIndex/text()", xnManager).Item(countNum).Value
+                        GroupAffiliationApp.AppGroupIndex = GroupAffiliationAppNode.SelectSingleNode("AppGroupIndex/text()", xnManager).Value
                     End If
                     GroupAffiliationAppList.Add(GroupAffiliationApp)
                     countNum += 1

@@ -165,53 +165,53 @@ Partial Public Class CMessageUtility
                 Return False
             End If
 
-            xmlnode = xmldocument.SelectSingleNode("//DateTime/Time/Year")
+            xmlnode = xmldocument.SelectSingleNode("//DateTime/Time/Year/text()")
             If Not xmlnode Is Nothing Then
                 SystemPermanentSetting.ComDateTime.Year = xmlnode.Value
             End If
-            xmlnode = xmldocument.SelectSingleNode("//DateTime/Time/Month")
+            xmlnode = xmldocument.SelectSingleNode("//DateTime/Time/Month/text()")
             If Not xmlnode Is Nothing Then
                 SystemPermanentSetting.ComDateTime.Month = xmlnode.Value
             End If
-            xmlnode = xmldocument.SelectSingleNode("//DateTime/Time/Day")
+            xmlnode = xmldocument.SelectSingleNode("//DateTime/Time/Day/text()")
             If Not xmlnode Is Nothing Then
                 SystemPermanentSetting.ComDateTime.Day = xmlnode.Value
             End If
-            xmlnode = xmldocument.SelectSingleNode("//DateTime/Time/Hour")
+            xmlnode = xmldocument.SelectSingleNode("//DateTime/Time/Hour/text()")
             If Not xmlnode Is Nothing Then
                 SystemPermanentSetting.ComDateTime.Hour = xmlnode.Value
             End If
-            xmlnode = xmldocument.SelectSingleNode("//DateTime/Time/Minute")
+            xmlnode = xmldocument.SelectSingleNode("//DateTime/Time/Minute/text()")
             If Not xmlnode Is Nothing Then
                 SystemPermanentSetting.ComDateTime.Minute = xmlnode.Value
             End If
 
-            xmlnode = xmldocument.SelectSingleNode("//DateTime/Time/TimeZone2/Enable")
+            xmlnode = xmldocument.SelectSingleNode("//DateTime/Time/TimeZone2/Enable/text()")
             If Not xmlnode Is Nothing Then
                 SystemPermanentSetting.ComDateTime.TimeZone2.Enable = xmlnode.Value
             End If
 
-            xmlnode = xmldocument.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection")
+            xmlnode = xmldocument.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection/text()")
             If Not xmlnode Is Nothing Then
                 SystemPermanentSetting.ComDateTime.TimeZone2.GmtDirection = xmlnode.Value
             End If
 
-            xmlnode = xmldocument.SelectSingleNode("//DateTime/Time/TimeZone2/Hour")
+            xmlnode = xmldocument.SelectSingleNode("//DateTime/Time/TimeZone2/Hour/text()")
             If Not xmlnode Is Nothing Then
                 SystemPermanentSetting.ComDateTime.TimeZone2.Hour = xmlnode.Value
             End If
 
-            xmlnode = xmldocument.SelectSingleNode("//DateTime/Time/TimeZone2/Minute")
+            xmlnode = xmldocument.SelectSingleNode("//DateTime/Time/TimeZone2/Minute/text()")
             If Not xmlnode Is Nothing Then
                 SystemPermanentSetting.ComDateTime.TimeZone2.Minute = xmlnode.Value
             End If
 
-            xmlnode = xmldocument.SelectSingleNode("//DateTime/SummerTime/Enable")
+            xmlnode = xmldocument.SelectSingleNode("//DateTime/SummerTime/Enable/text()")
             If Not xmlnode Is Nothing Then
                 SystemPermanentSetting.SummerTime.Enable = xmlnode.Value
             End If
 
-            xmlnode = xmldocument.SelectSingleNode("//DateTime/SummerTime/Value")
+            xmlnode = xmldocument.SelectSingleNode("//DateTime/SummerTime/Value/text()")
             If Not xmlnode Is Nothing Then
                 SystemPermanentSetting.SummerTime.Value = xmlnode.Value
             End If
@@ -286,10 +286,9 @@ Partial Public Class CMessageUtility
 
             For Each item As XmlNode In ProtectCopyProgramList
                 ProtectCopy = New DataObjectV62.Device.AdminSetting.Permanent.Parameter.CProtectCopyProgram
-                ' These paths also start with //, so they are evaluated from the document root,
-                ' not relative to item.
-                ProtectCopy.KeyNo = item.SelectSingleNode("//ProtectCopyProgram/KeyNo/text()", mng).Value
-                ProtectCopy.Lock = item.SelectSingleNode("//ProtectCopyProgram/Lock/text()", mng).Value
+                ' These paths are relative to item.
+                ProtectCopy.KeyNo = item.SelectSingleNode("KeyNo/text()", mng).Value
+                ProtectCopy.Lock = item.SelectSingleNode("Lock/text()", mng).Value
                 OperationLevel.ProtectCopyProgramList.Add(ProtectCopy)
             Next item
 

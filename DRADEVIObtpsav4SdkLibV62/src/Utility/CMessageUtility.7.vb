@@ -236,7 +236,7 @@ Partial Public Class CMessageUtility
 
         Try
             Dim t As Integer = 0
-            xmlNodeList = xmlDocument.SelectNodes("//OutputTrayStatusList/FeedTrayStatus")
+            xmlNodeList = xmlDocument.SelectNodes("//FeedTrayStatusList/FeedTrayStatus")
             FeedTrayStatusList = Nothing
             FeedTrayStatusList = New DataObjectV62.Device.AdminInfo.PartStatus.CFeedTrayStatusList
             For Each xn As XmlNode In xmlNodeList
@@ -282,7 +282,7 @@ Partial Public Class CMessageUtility
         xmlNamespaceManager.AddNamespace("m", MessageNamespace)
         Try
             Dim t As Integer = 0
-            xmlNodeList = xmlDocument.SelectNodes("//Toner/TonerStatusList/OutputTrayStatus")
+            xmlNodeList = xmlDocument.SelectNodes("//OutputTrayStatusList/OutputTrayStatus")
             OutputTrayStatusList = Nothing
             OutputTrayStatusList = New DataObjectV62.Device.AdminInfo.PartStatus.COutputTrayStatusList
             For Each xn As XmlNode In xmlNodeList

@@ -495,7 +495,6 @@ Partial Public Class CMessageUtility
                 SendJobInf.ScanConfiguration.IsThick = False
                 SendJobInf.ScanConfiguration.IsNegPosReverse = False
                 SendJobInf.ScanConfiguration.IsNoImageAreaErase = False
-                Return True
             End If
         End If
 
@@ -592,13 +591,12 @@ Partial Public Class CMessageUtility
     ''' <param name="MessageNamespace">The namespace of XML Message.</param>
     ''' <returns>The number of AuthCounter entries, or 0 when there are none. </returns>
     Public Shared Function SetUserCounter(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef userLst As CUserInfoCollection, ByVal htuserList As Hashtable) As Integer
-        ' Entries are paired by position. The i-th AuthCounter, the i-th AuthNo and the i-th
-        ' counter list of each kind are treated as one user's data, so every AuthCounter must
-        ' carry exactly one AuthNo and every list kind that appears anywhere in the reply. The
-        ' result is the number of AuthCounter entries, matched or not. 0 means there was no
-        ' AuthCounterList or some step failed. Example: three entries with AuthNo 5, 9 and 12, and
-        ' htuserList holding only "9" mapped to 2, fill only userLst.Item(2) from the second entry
-        ' and return 3.
+        ' Entries are paired by position: the i-th AuthCounter and the i-th AuthNo are
+        ' treated as one user's data, so every AuthCounter must carry exactly one AuthNo.
+        ' Each counter list is read from its own AuthCounter. The result is the number of
+        ' AuthCounter entries, matched or not. 0 means there was no AuthCounterList or some
+        ' step failed. Example: three entries with AuthNo 5, 9 and 12, and htuserList holding
+        ' only "9" mapped to 2, fill only userLst.Item(2) from the second entry and return 3.
         Dim obj As New XmlDocument
         obj.LoadXml(xmlMessage)
         Dim ns As New XmlNamespaceManager(obj.NameTable)
@@ -637,17 +635,14 @@ Partial Public Class CMessageUtility
                         With userLst.Item(index).AuthCounter
                             '設定
                             'TotalCounterList
-                            objNode = obj.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterList")
-                            ' This test covers the whole document. When any entry has a
-                            ' TotalCounterList, the matched user's list is rebuilt from scratch
-                            ' and the user's earlier counters are dropped.
+                            objNode = objNodeTemp.SelectSingleNode("TotalCounterList")
+                            ' This test covers the current entry. When it has a TotalCounterList, the matched
+                            ' user's list is rebuilt from scratch and the user's earlier counters are dropped.
                             If objNode IsNot Nothing Then
                                 .TotalCounterList = Nothing
                                 .TotalCounterList = New CTypeCounterCollection
-                                ' Item(i) is Nothing when there are fewer lists than entries. The
-                                ' For Each then throws and the method returns 0, and users filled
-                                ' before that point keep their new counters.
-                                objNodeSub = obj.SelectNodes("//AuthCounterList/AuthCounter/TotalCounterList").Item(i)
+                                ' The list is taken from the current entry.
+                                objNodeSub = objNode
                                 j = 0
                                 For Each objNodeTempSub As XmlNode In objNodeSub
                                     ' Children without a Type element, such as whitespace or
@@ -664,11 +659,11 @@ Partial Public Class CMessageUtility
                             End If
 
                             'CopyCounterList
-                            objNode = obj.SelectSingleNode("//AuthCounterList/AuthCounter/CopyCounterList")
+                            objNode = objNodeTemp.SelectSingleNode("CopyCounterList")
                             If objNode IsNot Nothing Then
                                 .CopyCounterList = Nothing
                                 .CopyCounterList = New CTypeCounterCollection
-                                objNodeSub = obj.SelectNodes("//AuthCounterList/AuthCounter/CopyCounterList").Item(i)
+                                objNodeSub = objNode
                                 j = 0
                                 For Each objNodeTempSub As XmlNode In objNodeSub
                                     If objNodeTempSub.SelectSingleNode("Type") Is Nothing Then Continue For
@@ -682,11 +677,11 @@ Partial Public Class CMessageUtility
                             End If
 
                             'PrintCounterList
-                            objNode = obj.SelectSingleNode("//AuthCounterList/AuthCounter/PrintCounterList")
+                            objNode = objNodeTemp.SelectSingleNode("PrintCounterList")
                             If objNode IsNot Nothing Then
                                 .PrintCounterList = Nothing
                                 .PrintCounterList = New CTypeCounterCollection
-                                objNodeSub = obj.SelectNodes("//AuthCounterList/AuthCounter/PrintCounterList").Item(i)
+                                objNodeSub = objNode
                                 j = 0
                                 For Each objNodeTempSub As XmlNode In objNodeSub
                                     If objNodeTempSub.SelectSingleNode("Type") Is Nothing Then Continue For
@@ -700,11 +695,11 @@ Partial Public Class CMessageUtility
                             End If
 
                             'ScanFaxCounterList
-                            objNode = obj.SelectSingleNode("//AuthCounterList/AuthCounter/ScanFaxCounterList")
+                            objNode = objNodeTemp.SelectSingleNode("ScanFaxCounterList")
                             If objNode IsNot Nothing Then
                                 .ScanFaxCounterList = Nothing
                                 .ScanFaxCounterList = New CTypeCounterCollection
-                                objNodeSub = obj.SelectNodes("//AuthCounterList/AuthCounter/ScanFaxCounterList").Item(i)
+                                objNodeSub = objNode
                                 j = 0
                                 For Each objNodeTempSub As XmlNode In objNodeSub
                                     If objNodeTempSub.SelectSingleNode("Type") Is Nothing Then Continue For
@@ -718,22 +713,22 @@ Partial Public Class CMessageUtility
                             End If
 
                             'TotalCounterData
-                            objNode = obj.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/Nin1TotalRate")
+                            objNode = objNodeTemp.SelectSingleNode("TotalCounterData/Nin1TotalRate")
                             If objNode IsNot Nothing Then
-                                .TotalCounterData.Nin1TotalRate = objNode.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/Nin1TotalRate").InnerText
+                                .TotalCounterData.Nin1TotalRate = objNode.InnerText
                             End If
 
-                            objNode = obj.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/DuplexTotalRate")
+                            objNode = objNodeTemp.SelectSingleNode("TotalCounterData/DuplexTotalRate")
                             If objNode IsNot Nothing Then
-                                .TotalCounterData.DuplexTotalRate = objNode.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/DuplexTotalRate").InnerText
+                                .TotalCounterData.DuplexTotalRate = objNode.InnerText
                             End If
 
                             'OtherCounterList
-                            objNode = obj.SelectSingleNode("//AuthCounterList/AuthCounter/OtherCounterList")
+                            objNode = objNodeTemp.SelectSingleNode("OtherCounterList")
                             If objNode IsNot Nothing Then
                                 .OtherCounterList = Nothing
                                 .OtherCounterList = New CTypeCounterCollection
-                                objNodeSub = obj.SelectNodes("//AuthCounterList/AuthCounter/OtherCounterList").Item(i)
+                                objNodeSub = objNode
                                 j = 0
                                 For Each objNodeTempSub As XmlNode In objNodeSub
                                     If objNodeTempSub.SelectSingleNode("Type") Is Nothing Then Continue For
