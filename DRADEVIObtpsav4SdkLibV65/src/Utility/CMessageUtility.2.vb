@@ -66,18 +66,15 @@ Namespace Utility
 						With trackLst.Item(iTrack).TrackCounter
 							Dim typeCounter As CTypeCounter
 
-							xnote = xdoc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterList")
+							xnote = xtrackCounter.SelectSingleNode("TotalCounterList")
 							If xnote IsNot Nothing Then
 								' The old collection is replaced, not merged, so counter types the
 								' device no longer reports drop out of this track.
 								.TotalCounterList = Nothing
 								.TotalCounterList = New CTypeCounterCollection
-								' Item(index) takes the list at the same position as the current
-								' TrackCounter, so the pairing holds only while every TrackCounter
-								' has one TotalCounterList. If Item returns Nothing, For Each
-								' throws and the whole call returns 0. The Copy, Print, ScanFax
+								' The list is taken from the current TrackCounter. The Copy, Print, ScanFax
 								' and OtherTrack lists below follow the same rule.
-								xnote = xdoc.SelectNodes("//TrackCounterList/TrackCounter/TotalCounterList").Item(index)
+								xnote = xnote
 
 								Dim typeCounterIndex As Integer = 0
 								For Each xTotalCounterList As System.Xml.XmlNode In xnote
@@ -95,11 +92,11 @@ Namespace Utility
 								Next
 							End If
 
-							xnote = xdoc.SelectSingleNode("//TrackCounterList/TrackCounter/CopyCounterList")
+							xnote = xtrackCounter.SelectSingleNode("CopyCounterList")
 							If xnote IsNot Nothing Then
 								.CopyCounterList = Nothing
 								.CopyCounterList = New CTypeCounterCollection
-								xnote = xdoc.SelectNodes("//TrackCounterList/TrackCounter/CopyCounterList").Item(index)
+								xnote = xnote
 
 								Dim typeCounterIndex As Integer = 0
 								For Each xCopyCounterList As System.Xml.XmlNode In xnote
@@ -114,11 +111,11 @@ Namespace Utility
 									End If
 								Next
 							End If
-							xnote = xdoc.SelectSingleNode("//TrackCounterList/TrackCounter/PrintCounterList")
+							xnote = xtrackCounter.SelectSingleNode("PrintCounterList")
 							If xnote IsNot Nothing Then
 								.PrintCounterList = Nothing
 								.PrintCounterList = New CTypeCounterCollection
-								xnote = xdoc.SelectNodes("//TrackCounterList/TrackCounter/PrintCounterList").Item(index)
+								xnote = xnote
 
 								Dim typeCounterIndex As Integer = 0
 								For Each xPrintCounterList As System.Xml.XmlNode In xnote
@@ -134,11 +131,11 @@ Namespace Utility
 								Next
 							End If
 
-							xnote = xdoc.SelectSingleNode("//TrackCounterList/TrackCounter/ScanFaxCounterList")
+							xnote = xtrackCounter.SelectSingleNode("ScanFaxCounterList")
 							If xnote IsNot Nothing Then
 								.ScanFaxCounterList = Nothing
 								.ScanFaxCounterList = New CTypeCounterCollection
-								xnote = xdoc.SelectNodes("//TrackCounterList/TrackCounter/ScanFaxCounterList").Item(index)
+								xnote = xnote
 
 								Dim typeCounterIndex As Integer = 0
 								For Each xScanFaxCounterList As System.Xml.XmlNode In xnote
@@ -153,20 +150,20 @@ Namespace Utility
 									End If
 								Next
 							End If
-							xnote = xdoc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/Nin1TotalRate")
+							xnote = xtrackCounter.SelectSingleNode("TotalCounterData/Nin1TotalRate")
 							If xnote IsNot Nothing Then
-								.TotalCounterData.Nin1TotalRate = xnote.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/Nin1TotalRate").InnerText
+								.TotalCounterData.Nin1TotalRate = xnote.InnerText
 							End If
-							xnote = xdoc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/DuplexTotalRate")
+							xnote = xtrackCounter.SelectSingleNode("TotalCounterData/DuplexTotalRate")
 							If xnote IsNot Nothing Then
-								.TotalCounterData.DuplexTotalRate = xnote.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/DuplexTotalRate").InnerText
+								.TotalCounterData.DuplexTotalRate = xnote.InnerText
 							End If
 							' その他TrackID
-							xnote = xdoc.SelectSingleNode("//TrackCounterList/TrackCounter/OtherTrackCounterList")
+							xnote = xtrackCounter.SelectSingleNode("OtherTrackCounterList")
 							If xnote IsNot Nothing Then
 								.OtherTrackCounterList = Nothing
 								.OtherTrackCounterList = New CTypeCounterCollection
-								xnote = xdoc.SelectNodes("//TrackCounterList/TrackCounter/OtherTrackCounterList").Item(index)
+								xnote = xnote
 
 								Dim typeCounterIndex As Integer = 0
 								For Each xOtherTrackCounterList As System.Xml.XmlNode In xnote
@@ -184,8 +181,7 @@ Namespace Utility
 						End With
 					End If
 					' This advances for every TrackCounter, matched or not, because index is the
-					' position used to pick this counter's TrackID and counter lists out of the
-					' document-wide node lists.
+					' position used to pick this counter's TrackID out of the document-wide node list.
 					index = index + 1
 				Next
 
@@ -522,60 +518,59 @@ ErrorHandle:
 				End If
 
 
-				' //Enable is searched over the whole message, not within WebDavSetting, so the
-				' first Enable element anywhere is used. A missing one throws and returns False.
-				DeviceNetworkSetting.WebDav.Enable = xdoc.SelectSingleNode("//Enable/text()").Value
+				' Enable is read under WebDavSetting only. A missing one throws and returns False.
+				DeviceNetworkSetting.WebDav.Enable = xnote.SelectSingleNode(".//Enable/text()").Value
 				' CertificationCharSet and TimeOut are read even when absent, so isNullStr
 				' receives Nothing for a missing element.
-				DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(xdoc.SelectSingleNode("//CertificationCharSet/text()"))
-				DeviceNetworkSetting.WebDav.TimeOut = isNullStr(xdoc.SelectSingleNode("//TimeOut/text()"))
+				DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(xnote.SelectSingleNode(".//CertificationCharSet/text()"))
+				DeviceNetworkSetting.WebDav.TimeOut = isNullStr(xnote.SelectSingleNode(".//TimeOut/text()"))
 				' Password and PasswordEnable are tested on their text node, so an empty element
 				' leaves the old value. The fields below are tested on the element, so an empty
 				' one passes Nothing to isNullStr.
-				If xdoc.SelectSingleNode("//Proxy/Password/text()") IsNot Nothing Then
-					DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(xdoc.SelectSingleNode("//Proxy/Password/text()"))
+				If xnote.SelectSingleNode(".//Proxy/Password/text()") IsNot Nothing Then
+					DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(xnote.SelectSingleNode(".//Proxy/Password/text()"))
 				End If
 
-				If xdoc.SelectSingleNode("//Proxy/PasswordEnable/text()") IsNot Nothing Then
-					DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(xdoc.SelectSingleNode("//Proxy/PasswordEnable/text()"))
+				If xnote.SelectSingleNode(".//Proxy/PasswordEnable/text()") IsNot Nothing Then
+					DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(xnote.SelectSingleNode(".//Proxy/PasswordEnable/text()"))
 
 				End If
 
-				If xdoc.SelectSingleNode("//Proxy/PortNo") IsNot Nothing Then
-					DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(xdoc.SelectSingleNode("//Proxy/PortNo/text()"))
+				If xnote.SelectSingleNode(".//Proxy/PortNo") IsNot Nothing Then
+					DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(xnote.SelectSingleNode(".//Proxy/PortNo/text()"))
 				End If
 
-				If xdoc.SelectSingleNode("//Proxy/ServerAddress") IsNot Nothing Then
-					DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(xdoc.SelectSingleNode("//Proxy/ServerAddress/text()"))
+				If xnote.SelectSingleNode(".//Proxy/ServerAddress") IsNot Nothing Then
+					DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(xnote.SelectSingleNode(".//Proxy/ServerAddress/text()"))
 				End If
 
-				If xdoc.SelectSingleNode("//Proxy/UserName") IsNot Nothing Then
-					DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(xdoc.SelectSingleNode("//Proxy/UserName/text()"))
+				If xnote.SelectSingleNode(".//Proxy/UserName") IsNot Nothing Then
+					DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(xnote.SelectSingleNode(".//Proxy/UserName/text()"))
 				End If
 
 
-				If xdoc.SelectSingleNode("//ChunkSend") IsNot Nothing Then
-					DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(xdoc.SelectSingleNode("//ChunkSend/text()"))
+				If xnote.SelectSingleNode(".//ChunkSend") IsNot Nothing Then
+					DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(xnote.SelectSingleNode(".//ChunkSend/text()"))
 				End If
 
-				If xdoc.SelectSingleNode("//VerificationStrength/ExpirationDate") IsNot Nothing Then
-					DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = isNullStr(xdoc.SelectSingleNode("//VerificationStrength/ExpirationDate/text()"))
+				If xnote.SelectSingleNode(".//VerificationStrength/ExpirationDate") IsNot Nothing Then
+					DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = isNullStr(xnote.SelectSingleNode(".//VerificationStrength/ExpirationDate/text()"))
 				End If
 
-				If xdoc.SelectSingleNode("//VerificationStrength/CN") IsNot Nothing Then
-					DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(xdoc.SelectSingleNode("//VerificationStrength/CN/text()"))
+				If xnote.SelectSingleNode(".//VerificationStrength/CN") IsNot Nothing Then
+					DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(xnote.SelectSingleNode(".//VerificationStrength/CN/text()"))
 				End If
 
-				If xdoc.SelectSingleNode("//VerificationStrength/KeyDirections") IsNot Nothing Then
-					DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = isNullStr(xdoc.SelectSingleNode("//VerificationStrength/KeyDirections/text()"))
+				If xnote.SelectSingleNode(".//VerificationStrength/KeyDirections") IsNot Nothing Then
+					DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = isNullStr(xnote.SelectSingleNode(".//VerificationStrength/KeyDirections/text()"))
 				End If
 
-				If xdoc.SelectSingleNode("//VerificationStrength/Chain") IsNot Nothing Then
-					DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(xdoc.SelectSingleNode("//VerificationStrength/Chain/text()"))
+				If xnote.SelectSingleNode(".//VerificationStrength/Chain") IsNot Nothing Then
+					DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(xnote.SelectSingleNode(".//VerificationStrength/Chain/text()"))
 				End If
 
-				If xdoc.SelectSingleNode("//VerificationStrength/LapseConfirmation") IsNot Nothing Then
-					DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = isNullStr(xdoc.SelectSingleNode("//VerificationStrength/LapseConfirmation/text()"))
+				If xnote.SelectSingleNode(".//VerificationStrength/LapseConfirmation") IsNot Nothing Then
+					DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = isNullStr(xnote.SelectSingleNode(".//VerificationStrength/LapseConfirmation/text()"))
 				End If
 				Return True
 			Catch ex As Exception

@@ -579,16 +579,16 @@ Namespace Utility
                             ' Server nodes the passes read items 0, 1 and 2.
                             DNSServer.Index = isNullStr(Node.SelectNodes("//Server/Index/text()", oNsmgr).Item(Index))
                             DNSServer.IpAddress = isNullStr(Node.SelectNodes("//Server/IpAddress/text()", oNsmgr).Item(Index))
-                            ' Priority is optional. When the Index-th Priority text is absent,
-                            ' Item returns Nothing and the server keeps the Priority of a new
-                            ' CDnsServer.
-                            If Not Node.SelectNodes("//Server/Priority/text()", oNsmgr).Item(Index) Is Nothing Then
-                                DNSServer.Priority = isNullStr(Node.SelectNodes("//Server/Priority/text()", oNsmgr).Item(Index))
+                            ' Priority is optional. When this Server has no Priority text, the server keeps the
+                            ' Priority of a new CDnsServer.
+                            If Not Node.SelectSingleNode("Priority/text()", oNsmgr) Is Nothing Then
+                                DNSServer.Priority = isNullStr(Node.SelectSingleNode("Priority/text()", oNsmgr))
                             End If
 
                             .DNSServerList.Add(DNSServer.Copy)
                             Index = Index + 1
                         Next
+                        Dim dnsIpv4Count As Integer = Index
 
                         '■DNSIpv6サーバーリスト
                         .DNSIpv6ServerList = Nothing
@@ -615,7 +615,7 @@ Namespace Utility
 
 
                         '■DNSServerは8件にする
-                        For Index = Index To 7
+                        For Index = dnsIpv4Count To 7
                             ' This loop pads only DNSServerList, never DNSIpv6ServerList, up to
                             ' eight entries with blank CDnsServer objects. For example, three
                             ' Server nodes leave Index at 3, so entries 3 to 7 are added and the

@@ -308,8 +308,8 @@ Namespace Utility
                             Debug.Print("IpAddress:          {0}", WinsServer.IpAddress)
                             ' Priority is optional per server; without it the new object's default
                             ' Priority is kept.
-                            If winsServerNode.SelectNodes("//Server/Priority/text()", nsmgr).Item(i) IsNot Nothing Then
-                                WinsServer.Priority = isNullStr(winsServerNode.SelectNodes("//Server/Priority/text()", nsmgr).Item(i))
+                            If winsServerNode.SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing Then
+                                WinsServer.Priority = isNullStr(winsServerNode.SelectSingleNode("Priority/text()", nsmgr))
                             End If
                             Debug.Print("Priority:           {0}", WinsServer.Priority)
                             .WinsServerList.Add(WinsServer.Copy())

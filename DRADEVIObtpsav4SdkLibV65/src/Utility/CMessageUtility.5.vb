@@ -83,40 +83,40 @@ Partial Public Class CMessageUtility
             ' Fax system settings
             xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay")
             If xmlNode IsNot Nothing Then
-                xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AddressType")
+                xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AddressType/text()")
                 If xmlNode IsNot Nothing Then Panel.FaxDisplay.AddressType = xmlNode.Value
 
-                xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay")
+                xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay/text()")
                 If xmlNode IsNot Nothing Then Panel.FaxDisplay.AutoChangeReceiveDisplay = xmlNode.Value
 
-                xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay")
+                xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay/text()")
                 If xmlNode IsNot Nothing Then Panel.FaxDisplay.AutoChangeSendDisplay = xmlNode.Value
 
-                xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Display")
+                xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Display/text()")
                 If xmlNode IsNot Nothing Then Panel.FaxDisplay.Display = xmlNode.Value
 
-                xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Page")
+                xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Page/text()")
                 If xmlNode IsNot Nothing Then Panel.FaxDisplay.Page = xmlNode.Value
 
-                xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/SearchKey")
+                xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/SearchKey/text()")
                 If xmlNode IsNot Nothing Then Panel.FaxDisplay.SearchKey = xmlNode.Value
 
-                xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/WellUse")
+                xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/WellUse/text()")
                 If xmlNode IsNot Nothing Then Panel.FaxDisplay.WellUse = xmlNode.Value
             End If
 
             '初期画面
             xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode")
             If xmlNode IsNot Nothing Then
-                xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Copy")
+                xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Copy/text()")
                 If xmlNode IsNot Nothing Then
                     Panel.InitialMode.CopyInfo = xmlNode.Value
                 End If
-                xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Fax")
+                xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Fax/text()")
                 If xmlNode IsNot Nothing Then
                     Panel.InitialMode.Fax = xmlNode.Value
                 End If
-                xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Scan")
+                xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Scan/text()")
                 If xmlNode IsNot Nothing Then
                     Panel.InitialMode.Scan = xmlNode.Value
                 End If
@@ -126,15 +126,15 @@ Partial Public Class CMessageUtility
             xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset")
             If xmlNode IsNot Nothing Then
 
-                xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Direction")
+                xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Direction/text()")
                 If xmlNode IsNot Nothing Then
                     Panel.NextJobReset.Direction = xmlNode.Value
                 End If
-                xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Send")
+                xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Send/text()")
                 If xmlNode IsNot Nothing Then
                     Panel.NextJobReset.Send = xmlNode.Value
                 End If
-                xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Staple")
+                xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Staple/text()")
                 If xmlNode IsNot Nothing Then
                     Panel.NextJobReset.Staple = xmlNode.Value
                 End If
@@ -143,23 +143,23 @@ Partial Public Class CMessageUtility
             ' Scan system settings
             xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay")
             If xmlNode IsNot Nothing Then
-                xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay")
+                xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay/text()")
                 If xmlNode IsNot Nothing Then
                     Panel.ScanDisplay.AddressTypeDisplay = xmlNode.Value
                 End If
-                xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Display")
+                xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Display/text()")
                 If xmlNode IsNot Nothing Then
                     Panel.ScanDisplay.Display = xmlNode.Value
                 End If
-                xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Page")
+                xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Page/text()")
                 If xmlNode IsNot Nothing Then
                     Panel.ScanDisplay.Page = xmlNode.Value
                 End If
-                xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/SearchKey")
+                xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/SearchKey/text()")
                 If xmlNode IsNot Nothing Then
                     Panel.ScanDisplay.SearchKey = xmlNode.Value
                 End If
-                xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/WellUse")
+                xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/WellUse/text()")
                 If xmlNode IsNot Nothing Then
                     Panel.ScanDisplay.WellUse = xmlNode.Value
                 End If
@@ -168,15 +168,15 @@ Partial Public Class CMessageUtility
             'System行き・システム自動リセットを可能とする
             xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset")
             If xmlNode IsNot Nothing Then
-                xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo")
+                xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo/text()")
                 If xmlNode IsNot Nothing Then
                     Panel.SystemAutoReset.DefaultInfo = xmlNode.Value
                 End If
-                xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Enable")
+                xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Enable/text()")
                 If xmlNode IsNot Nothing Then
                     Panel.SystemAutoReset.Enable = xmlNode.Value
                 End If
-                xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Time")
+                xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Time/text()")
                 If xmlNode IsNot Nothing Then
                     Panel.SystemAutoReset.Time = xmlNode.Value
                 End If
@@ -252,11 +252,17 @@ Partial Public Class CMessageUtility
             Dim softkeyNodes As XmlNodeList = xmlDoc.SelectNodes("//SoftKeySetting/SoftkeyList/Softkey")
             If softkeyNodes IsNot Nothing Then
 
-                ' From here Panel.SoftKeySetting is a new object, not the one that received
-                ' SlideMenu, Tenkey, ZoomDisplay and SlideMenuTheme above. Below, it receives only
-                ' the soft key list.
+                ' From here Panel.SoftKeySetting is a new object that keeps SlideMenu, Tenkey,
+                ' ZoomDisplay and SlideMenuTheme read above and receives the soft key list.
+                Dim oldSoftKeySetting As Parameter.CSoftKeySetting = Panel.SoftKeySetting
                 Panel.SoftKeySetting = Nothing
                 Panel.SoftKeySetting = New Parameter.CSoftKeySetting
+                If oldSoftKeySetting IsNot Nothing Then
+                    Panel.SoftKeySetting.SlideMenu = oldSoftKeySetting.SlideMenu
+                    Panel.SoftKeySetting.Tenkey = oldSoftKeySetting.Tenkey
+                    Panel.SoftKeySetting.ZoomDisplay = oldSoftKeySetting.ZoomDisplay
+                    Panel.SoftKeySetting.SlideMenuTheme = oldSoftKeySetting.SlideMenuTheme
+                End If
 
                 For Each softkeyNode As XmlElement In softkeyNodes
                     If softkeyNode IsNot Nothing Then
@@ -486,22 +492,19 @@ Partial Public Class CMessageUtility
             GroupAffiliationAppList = New CGroupAffiliationAppList
             For Each xmlnode As XmlNode In xmlnodeList
                 Dim GroupAffiliationApp As New CGroupAffiliationApp
-                ' The element check and the text lookup are counted separately across the
-                ' document. An AppId element that is present but empty passes the check yet has no
-                ' text node, so the i-th text() then belongs to a later entry, or is absent and
-                ' throws. AppId, AppName and AppGroupIndex each stay aligned only if every entry
-                ' has them with text.
-                tempxmlnode = xmlnode.SelectNodes("//GroupAffiliationApp/AppId", xmlNameSpaceManager).Item(i)
+                ' Each child is read from this GroupAffiliationApp; a missing or empty one leaves the
+                ' field at the value it got from New.
+                tempxmlnode = xmlnode.SelectSingleNode("AppId/text()", xmlNameSpaceManager)
                 If tempxmlnode IsNot Nothing Then
-                    GroupAffiliationApp.AppId = xmlnode.SelectNodes("//GroupAffiliationApp/AppId/text()", xmlNameSpaceManager).Item(i).Value
+                    GroupAffiliationApp.AppId = xmlnode.SelectSingleNode("AppId/text()", xmlNameSpaceManager).Value
                 End If
-                tempxmlnode = xmlnode.SelectNodes("//GroupAffiliationApp/AppName", xmlNameSpaceManager).Item(i)
+                tempxmlnode = xmlnode.SelectSingleNode("AppName/text()", xmlNameSpaceManager)
                 If tempxmlnode IsNot Nothing Then
-                    GroupAffiliationApp.AppName = xmlnode.SelectNodes("//GroupAffiliationApp/AppName/text()", xmlNameSpaceManager).Item(i).Value
+                    GroupAffiliationApp.AppName = xmlnode.SelectSingleNode("AppName/text()", xmlNameSpaceManager).Value
                 End If
-                tempxmlnode = xmlnode.SelectNodes("//GroupAffiliationApp/AppGroupIndex", xmlNameSpaceManager).Item(i)
+                tempxmlnode = xmlnode.SelectSingleNode("AppGroupIndex/text()", xmlNameSpaceManager)
                 If tempxmlnode IsNot Nothing Then
-                    GroupAffiliationApp.AppGroupIndex = xmlnode.SelectNodes("//GroupAffiliationApp/AppGroupIndex/text()", xmlNameSpaceManager).Item(i).Value
+                    GroupAffiliationApp.AppGroupIndex = xmlnode.SelectSingleNode("AppGroupIndex/text()", xmlNameSpaceManager).Value
                 End If
                 GroupAffiliationAppList.Add(GroupAffiliationApp)
                 i = i + 1

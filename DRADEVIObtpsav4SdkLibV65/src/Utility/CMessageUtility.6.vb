@@ -138,57 +138,57 @@ Namespace Utility
                     Return False
                 End If
 
-                xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/Year")
+                xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/Year/text()")
                 If xmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Year = xmlNode.Value
                 End If
 
-                xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/Month")
+                xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/Month/text()")
                 If xmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Month = xmlNode.Value
                 End If
 
-                xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/Day")
+                xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/Day/text()")
                 If xmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Day = xmlNode.Value
                 End If
 
-                xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/Hour")
+                xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/Hour/text()")
                 If xmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Hour = xmlNode.Value
                 End If
 
-                xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/Minute")
+                xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/Minute/text()")
                 If xmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.Minute = xmlNode.Value
                 End If
 
-                xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Enable")
+                xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Enable/text()")
                 If xmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Enable = xmlNode.Value
                 End If
 
-                xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection")
+                xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/GmtDirection/text()")
                 If xmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.GmtDirection = xmlNode.Value
                 End If
 
-                xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Hour")
+                xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Hour/text()")
                 If xmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Hour = xmlNode.Value
                 End If
 
-                xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Minute")
+                xmlNode = xmlDoc.SelectSingleNode("//DateTime/Time/TimeZone2/Minute/text()")
                 If xmlNode IsNot Nothing Then
                     SystemPermanentSetting.ComDateTime.TimeZone2.Minute = xmlNode.Value
                 End If
 
-                xmlNode = xmlDoc.SelectSingleNode("//DateTime/SummerTime/Enable")
+                xmlNode = xmlDoc.SelectSingleNode("//DateTime/SummerTime/Enable/text()")
                 If xmlNode IsNot Nothing Then
                     SystemPermanentSetting.SummerTime.Enable = xmlNode.Value
                 End If
 
-                xmlNode = xmlDoc.SelectSingleNode("//DateTime/SummerTime/Value")
+                xmlNode = xmlDoc.SelectSingleNode("//DateTime/SummerTime/Value/text()")
                 If xmlNode IsNot Nothing Then
                     SystemPermanentSetting.SummerTime.Value = xmlNode.Value
                 End If

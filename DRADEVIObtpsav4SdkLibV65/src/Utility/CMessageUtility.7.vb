@@ -267,7 +267,7 @@ Namespace Utility
                 Dim item As XmlNode
                 Dim itemNodes As XmlNodeList
                 Dim i As Integer = 0
-                itemNodes = doc.SelectNodes("//OutputTrayStatusList/FeedTrayStatus")
+                itemNodes = doc.SelectNodes("//FeedTrayStatusList/FeedTrayStatus")
 
                 ' The caller's list is replaced before parsing. On False it holds the trays read
                 ' up to the failure, not its earlier contents.
@@ -336,7 +336,7 @@ Namespace Utility
                 Dim item As XmlNode
                 Dim itemNodes As XmlNodeList
                 Dim i As Integer = 0
-                itemNodes = doc.SelectNodes("//Toner/TonerStatusList/OutputTrayStatus")
+                itemNodes = doc.SelectNodes("//OutputTrayStatusList/OutputTrayStatus")
 
                 ' The caller's list is replaced here, so on False it holds only the entries read
                 ' before the failure.

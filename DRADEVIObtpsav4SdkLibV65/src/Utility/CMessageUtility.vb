@@ -418,9 +418,6 @@ Partial Public Class CMessageUtility
                 SendJobInf.ScanConfiguration.IsThick = False
                 SendJobInf.ScanConfiguration.IsNegPosReverse = False
                 SendJobInf.ScanConfiguration.IsNoImageAreaErase = False
-                ' Returning here means SendConfiguration is read only when the reply has no
-                ' ScanConfiguration.
-                Return True
             Else
                 Return False
             End If
@@ -533,8 +530,8 @@ Partial Public Class CMessageUtility
             If node Is Nothing Then
                 Return Nothing
             Else
-                ' i is the position of the current AuthCounter. It indexes document-wide node
-                ' lists so that the i-th AuthNo and the i-th counter lists belong to this entry.
+                ' i is the position of the current AuthCounter. It indexes the document-wide AuthNo
+                ' list so that the i-th AuthNo belongs to this entry.
                 i = 0
                 nodes = xmlDoc.SelectNodes("//AuthCounterList/AuthCounter")
                 For Each nodeList In nodes
@@ -545,25 +542,21 @@ Partial Public Class CMessageUtility
                     ' AuthNo values not in htuserList are skipped. i still advances, so positions
                     ' stay aligned.
                     If bIsContains = True Then
-                        ' Takes the first matching counter list in the document, not this entry's,
-                        ' as a presence check. If no AuthCounter has one, this user's list is left
-                        ' as it was.
+                        ' Takes this entry's counter list as a presence check. If it has none, this user's
+                        ' list is left as it was.
                         nIndex = htuserList.Item(list_AuthNo)
                         CurrentUserInfo = userLst.Item(nIndex)
                         CurrentUserAuthAtr = CurrentUserInfo.AuthCounter
-                        node = xmlDoc.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterList")
+                        node = nodeList.SelectSingleNode("TotalCounterList")
                         If node Is Nothing Then
                         Else
                             ' The existing list is replaced, not merged. A user present in the
                             ' reply loses any entries it had before.
                             CurrentUserAuthAtr.TotalCounterList = Nothing
                             CurrentUserAuthAtr.TotalCounterList = New DataObjectV65.Device.UserAuth.Parameter.CTypeCounterCollection
-                            ' Item(i) assumes every AuthCounter carries a TotalCounterList, so
-                            ' that positions match. If the list is shorter, Item returns Nothing
-                            ' and the For Each that follows throws. The exception ends the whole
-                            ' call with a return of 0. The same pattern applies to the Copy,
-                            ' Print, ScanFax and Other lists below.
-                            TotalCounterList = xmlDoc.SelectNodes("//AuthCounterList/AuthCounter/TotalCounterList").Item(i)
+                            ' The list is this AuthCounter's own. The same applies to the Copy, Print, ScanFax
+                            ' and Other lists below.
+                            TotalCounterList = node
                             TotalCounterCount = 0
                             For Each TotalChild As XmlNode In TotalCounterList
                                 ' Children without a Type are ignored. A child with Type but no
@@ -581,12 +574,12 @@ Partial Public Class CMessageUtility
                             Next
                         End If
 
-                        node = xmlDoc.SelectSingleNode("//AuthCounterList/AuthCounter/CopyCounterList")
+                        node = nodeList.SelectSingleNode("CopyCounterList")
                         If node Is Nothing Then
                         Else
                             CurrentUserAuthAtr.CopyCounterList = Nothing
                             CurrentUserAuthAtr.CopyCounterList = New DataObjectV65.Device.UserAuth.Parameter.CTypeCounterCollection
-                            CopyCounterList = xmlDoc.SelectNodes("//AuthCounterList/AuthCounter/CopyCounterList").Item(i)
+                            CopyCounterList = node
                             CopyCounter = 0
                             For Each CopyChild As XmlNode In CopyCounterList
                                 If CopyChild.SelectSingleNode("Type") Is Nothing Then
@@ -600,12 +593,12 @@ Partial Public Class CMessageUtility
                             Next
                         End If
 
-                        node = xmlDoc.SelectSingleNode("//AuthCounterList/AuthCounter/PrintCounterList")
+                        node = nodeList.SelectSingleNode("PrintCounterList")
                         If node Is Nothing Then
                         Else
                             CurrentUserAuthAtr.PrintCounterList = Nothing
                             CurrentUserAuthAtr.PrintCounterList = New DataObjectV65.Device.UserAuth.Parameter.CTypeCounterCollection
-                            PrintCounterList = xmlDoc.SelectNodes("//AuthCounterList/AuthCounter/PrintCounterList").Item(i)
+                            PrintCounterList = node
                             PrintCounter = 0
                             For Each PrintChild As XmlNode In PrintCounterList
                                 If PrintChild.SelectSingleNode("Type") Is Nothing Then
@@ -619,12 +612,12 @@ Partial Public Class CMessageUtility
                             Next
                         End If
 
-                        node = xmlDoc.SelectSingleNode("//AuthCounterList/AuthCounter/ScanFaxCounterList")
+                        node = nodeList.SelectSingleNode("ScanFaxCounterList")
                         If node Is Nothing Then
                         Else
                             CurrentUserAuthAtr.ScanFaxCounterList = Nothing
                             CurrentUserAuthAtr.ScanFaxCounterList = New DataObjectV65.Device.UserAuth.Parameter.CTypeCounterCollection
-                            ScanFaxCounterList = xmlDoc.SelectNodes("//AuthCounterList/AuthCounter/ScanFaxCounterList").Item(i)
+                            ScanFaxCounterList = node
                             ScanFaxCouter = 0
                             For Each ScanFaxChild As XmlNode In ScanFaxCounterList
                                 If ScanFaxChild.SelectSingleNode("Type") Is Nothing Then
@@ -638,26 +631,25 @@ Partial Public Class CMessageUtility
                             Next
                         End If
 
-                        ' The rates are read with document-wide paths, so this takes the first
-                        ' TotalCounterData in the reply.
-                        node = xmlDoc.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/Nin1TotalRate")
+                        ' The rates are read from this AuthCounter's TotalCounterData.
+                        node = nodeList.SelectSingleNode("TotalCounterData/Nin1TotalRate")
                         If node Is Nothing Then
                         Else
-                            CurrentUserAuthAtr.TotalCounterData.Nin1TotalRate = node.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/Nin1TotalRate").InnerText
+                            CurrentUserAuthAtr.TotalCounterData.Nin1TotalRate = node.InnerText
                         End If
 
-                        node = xmlDoc.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/DuplexTotalRate")
+                        node = nodeList.SelectSingleNode("TotalCounterData/DuplexTotalRate")
                         If node Is Nothing Then
                         Else
-                            CurrentUserAuthAtr.TotalCounterData.DuplexTotalRate = node.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/DuplexTotalRate").InnerText
+                            CurrentUserAuthAtr.TotalCounterData.DuplexTotalRate = node.InnerText
                         End If
 
-                        node = xmlDoc.SelectSingleNode("//AuthCounterList/AuthCounter/OtherCounterList")
+                        node = nodeList.SelectSingleNode("OtherCounterList")
                         If node Is Nothing Then
                         Else
                             CurrentUserAuthAtr.OtherCounterList = Nothing
                             CurrentUserAuthAtr.OtherCounterList = New DataObjectV65.Device.UserAuth.Parameter.CTypeCounterCollection
-                            OtherCounterList = xmlDoc.SelectNodes("//AuthCounterList/AuthCounter/OtherCounterList").Item(i)
+                            OtherCounterList = node
                             OtherCounter = 0
                             For Each OtherChild As XmlNode In OtherCounterList
                                 If OtherChild.SelectSingleNode("Type") Is Nothing Then
