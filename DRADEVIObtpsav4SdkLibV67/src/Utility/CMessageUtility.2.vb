@@ -69,18 +69,14 @@ Namespace Utility
                         Dim tc As dataobjectv67.Device.UserAuth.Parameter.CTrackCounter = trackLst.Item(key).TrackCounter
                         '一件ずつトラックカウンタに設定していく
                         'TotalCounterList
-                        resNode = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterList")
-                        ' This presence test covers the whole document, while the list used below
-                        ' is taken by position i. If one TrackCounter has this list, every
-                        ' TrackCounter before and at it must have one too. Otherwise Item(i) is
-                        ' Nothing or the wrong account's list, and a Nothing makes the For Each
-                        ' throw, giving 0.
+                        resNode = trackCounter.SelectSingleNode("TotalCounterList")
+                        ' This presence test and the list used below are both this TrackCounter's own.
                         If Not resNode Is Nothing Then
                             tc.TotalCounterList = Nothing
                             ' The collection is replaced rather than appended to, so counters from
                             ' an earlier message never add up with the new ones.
                             tc.TotalCounterList = New dataobjectv67.Device.UserAuth.Parameter.CTypeCounterCollection
-                            resNode = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/TotalCounterList").Item(i)
+                            resNode = resNode
                             Dim iTotalCounterList As Integer = 0
                             For Each customTotalCounter As XmlNode In resNode
                                 ' Child elements without a Type are skipped. An element with a
@@ -96,11 +92,11 @@ Namespace Utility
                             Next
                         End If
                         'CopyCounterList
-                        resNode = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/CopyCounterList")
+                        resNode = trackCounter.SelectSingleNode("CopyCounterList")
                         If Not resNode Is Nothing Then
                             tc.CopyCounterList = Nothing
                             tc.CopyCounterList = New dataobjectv67.Device.UserAuth.Parameter.CTypeCounterCollection
-                            resNode = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/CopyCounterList").Item(i)
+                            resNode = resNode
                             Dim iCopyCounterList As Integer = 0
                             For Each customCopyCounter As XmlNode In resNode
                                 If Not customCopyCounter.SelectSingleNode("Type") Is Nothing Then
@@ -113,11 +109,11 @@ Namespace Utility
                             Next
                         End If
                         'PrintCounterList
-                        resNode = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/PrintCounterList")
+                        resNode = trackCounter.SelectSingleNode("PrintCounterList")
                         If Not resNode Is Nothing Then
                             tc.PrintCounterList = Nothing
                             tc.PrintCounterList = New dataobjectv67.Device.UserAuth.Parameter.CTypeCounterCollection
-                            resNode = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/PrintCounterList").Item(i)
+                            resNode = resNode
                             Dim iPrintCounterList As Integer = 0
                             For Each customPrintCounter As XmlNode In resNode
                                 If Not customPrintCounter.SelectSingleNode("Type") Is Nothing Then
@@ -130,11 +126,11 @@ Namespace Utility
                             Next
                         End If
                         'ScanFaxCounterList
-                        resNode = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/ScanFaxCounterList")
+                        resNode = trackCounter.SelectSingleNode("ScanFaxCounterList")
                         If Not resNode Is Nothing Then
                             tc.ScanFaxCounterList = Nothing
                             tc.ScanFaxCounterList = New dataobjectv67.Device.UserAuth.Parameter.CTypeCounterCollection
-                            resNode = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/ScanFaxCounterList").Item(i)
+                            resNode = resNode
                             Dim iScanFaxCounterList As Integer = 0
                             For Each customScanFaxCounter As XmlNode In resNode
                                 If Not customScanFaxCounter.SelectSingleNode("Type") Is Nothing Then
@@ -147,22 +143,22 @@ Namespace Utility
                             Next
                         End If
                         'TotalCounterData
-                        resNode = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/Nin1TotalRate")
+                        resNode = trackCounter.SelectSingleNode("TotalCounterData/Nin1TotalRate")
                         ' The two rates are overwritten only when their element exists. Unlike the
                         ' lists, an absent rate keeps whatever value the object held before.
                         If Not resNode Is Nothing Then
-                            tc.TotalCounterData.Nin1TotalRate = resNode.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/Nin1TotalRate").InnerText
+                            tc.TotalCounterData.Nin1TotalRate = resNode.InnerText
                         End If
-                        resNode = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/DuplexTotalRate")
+                        resNode = trackCounter.SelectSingleNode("TotalCounterData/DuplexTotalRate")
                         If Not resNode Is Nothing Then
-                            tc.TotalCounterData.DuplexTotalRate = resNode.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/DuplexTotalRate").InnerText
+                            tc.TotalCounterData.DuplexTotalRate = resNode.InnerText
                         End If
                         'OtherTrackCounterList
-                        resNode = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/OtherTrackCounterList")
+                        resNode = trackCounter.SelectSingleNode("OtherTrackCounterList")
                         If Not resNode Is Nothing Then
                             tc.OtherTrackCounterList = Nothing
                             tc.OtherTrackCounterList = New dataobjectv67.Device.UserAuth.Parameter.CTypeCounterCollection
-                            resNode = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/OtherTrackCounterList").Item(i)
+                            resNode = resNode
                             Dim iOtherTrackCounterList As Integer = 0
                             For Each customOtherCounter As XmlNode In resNode
                                 If Not customOtherCounter.SelectSingleNode("Type") Is Nothing Then
@@ -177,7 +173,7 @@ Namespace Utility
                         tc = Nothing
                     End If
                     ' i advances for every TrackCounter, matched or not, so it stays in step with
-                    ' the positional lists above.
+                    ' the positional TrackID lookup above.
                     i += 1
                 Next
 
@@ -531,59 +527,59 @@ Namespace Utility
                 If resNode Is Nothing Then
                     Return False
                 End If
-                DeviceNetworkSetting.WebDav.Enable = xmlDoc.SelectSingleNode("//Enable/text()").Value
+                DeviceNetworkSetting.WebDav.Enable = resNode.SelectSingleNode(".//Enable/text()").Value
 
-                DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(xmlDoc.SelectSingleNode("//CertificationCharSet/text()"))
-                DeviceNetworkSetting.WebDav.TimeOut = isNullStr(xmlDoc.SelectSingleNode("//TimeOut/text()"))
+                DeviceNetworkSetting.WebDav.CertificationCharSet = isNullStr(resNode.SelectSingleNode(".//CertificationCharSet/text()"))
+                DeviceNetworkSetting.WebDav.TimeOut = isNullStr(resNode.SelectSingleNode(".//TimeOut/text()"))
 
                 ' The proxy password fields are guarded on their text node. An empty Password or
                 ' PasswordEnable element therefore keeps the previous value.
-                If xmlDoc.SelectSingleNode("//Proxy/Password/text()") Is Nothing = False Then
-                    DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(xmlDoc.SelectSingleNode("//Proxy/Password/text()"))
+                If resNode.SelectSingleNode(".//Proxy/Password/text()") Is Nothing = False Then
+                    DeviceNetworkSetting.WebDav.Proxy.Password = isNullStr(resNode.SelectSingleNode(".//Proxy/Password/text()"))
                 End If
 
-                If xmlDoc.SelectSingleNode("//Proxy/PasswordEnable/text()") Is Nothing = False Then
-                    DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(xmlDoc.SelectSingleNode("//Proxy/PasswordEnable/text()"))
+                If resNode.SelectSingleNode(".//Proxy/PasswordEnable/text()") Is Nothing = False Then
+                    DeviceNetworkSetting.WebDav.Proxy.PasswordEnable = isNullStr(resNode.SelectSingleNode(".//Proxy/PasswordEnable/text()"))
                 End If
 
                 ' From here on, the guard tests only that the element exists. An empty element
                 ' still reaches isNullStr with a Nothing text node and overwrites the field with
                 ' whatever isNullStr returns for it.
-                If xmlDoc.SelectSingleNode("//Proxy/PortNo") Is Nothing = False Then
-                    DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(xmlDoc.SelectSingleNode("//Proxy/PortNo/text()"))
+                If resNode.SelectSingleNode(".//Proxy/PortNo") Is Nothing = False Then
+                    DeviceNetworkSetting.WebDav.Proxy.PortNo = isNullStr(resNode.SelectSingleNode(".//Proxy/PortNo/text()"))
                 End If
 
-                If xmlDoc.SelectSingleNode("//Proxy/ServerAddress") Is Nothing = False Then
-                    DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(xmlDoc.SelectSingleNode("//Proxy/ServerAddress/text()"))
+                If resNode.SelectSingleNode(".//Proxy/ServerAddress") Is Nothing = False Then
+                    DeviceNetworkSetting.WebDav.Proxy.ServerAddress = isNullStr(resNode.SelectSingleNode(".//Proxy/ServerAddress/text()"))
                 End If
 
-                If xmlDoc.SelectSingleNode("//Proxy/UserName") Is Nothing = False Then
-                    DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(xmlDoc.SelectSingleNode("//Proxy/UserName/text()"))
+                If resNode.SelectSingleNode(".//Proxy/UserName") Is Nothing = False Then
+                    DeviceNetworkSetting.WebDav.Proxy.UserName = isNullStr(resNode.SelectSingleNode(".//Proxy/UserName/text()"))
                 End If
 
 
-                If xmlDoc.SelectSingleNode("//ChunkSend") Is Nothing = False Then
-                    DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(xmlDoc.SelectSingleNode("//ChunkSend/text()"))
+                If resNode.SelectSingleNode(".//ChunkSend") Is Nothing = False Then
+                    DeviceNetworkSetting.WebDav.ChunkSend = isNullStr(resNode.SelectSingleNode(".//ChunkSend/text()"))
                 End If
 
-                If xmlDoc.SelectSingleNode("//VerificationStrength/ExpirationDate") Is Nothing = False Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/ExpirationDate/text()"))
+                If resNode.SelectSingleNode(".//VerificationStrength/ExpirationDate") Is Nothing = False Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.ExpirationDate = isNullStr(resNode.SelectSingleNode(".//VerificationStrength/ExpirationDate/text()"))
                 End If
 
-                If xmlDoc.SelectSingleNode("//VerificationStrength/CN") Is Nothing = False Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/CN/text()"))
+                If resNode.SelectSingleNode(".//VerificationStrength/CN") Is Nothing = False Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.CN = isNullStr(resNode.SelectSingleNode(".//VerificationStrength/CN/text()"))
                 End If
 
-                If xmlDoc.SelectSingleNode("//VerificationStrength/KeyDirections") Is Nothing = False Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/KeyDirections/text()"))
+                If resNode.SelectSingleNode(".//VerificationStrength/KeyDirections") Is Nothing = False Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.KeyDirections = isNullStr(resNode.SelectSingleNode(".//VerificationStrength/KeyDirections/text()"))
                 End If
 
-                If xmlDoc.SelectSingleNode("//VerificationStrength/Chain") Is Nothing = False Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/Chain/text()"))
+                If resNode.SelectSingleNode(".//VerificationStrength/Chain") Is Nothing = False Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.Chain = isNullStr(resNode.SelectSingleNode(".//VerificationStrength/Chain/text()"))
                 End If
 
-                If xmlDoc.SelectSingleNode("//VerificationStrength/LapseConfirmation") Is Nothing = False Then
-                    DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = isNullStr(xmlDoc.SelectSingleNode("//VerificationStrength/LapseConfirmation/text()"))
+                If resNode.SelectSingleNode(".//VerificationStrength/LapseConfirmation") Is Nothing = False Then
+                    DeviceNetworkSetting.WebDav.VerificationStrength.LapseConfirmation = isNullStr(resNode.SelectSingleNode(".//VerificationStrength/LapseConfirmation/text()"))
                 End If
 
                 Return True

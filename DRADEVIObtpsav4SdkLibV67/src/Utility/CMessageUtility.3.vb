@@ -226,8 +226,8 @@ Namespace Utility
 
                             ' Priority is optional. When it is absent, the new server keeps its
                             ' default Priority.
-                            If winsServerNode.SelectNodes("//Server/Priority/text()", nsmgr).Item(count) IsNot Nothing Then
-                                winsServer.Priority = isNullStr(winsServerNode.SelectNodes("//Server/Priority/text()", nsmgr).Item(count))
+                            If winsServerNode.SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing Then
+                                winsServer.Priority = isNullStr(winsServerNode.SelectSingleNode("Priority/text()", nsmgr))
                             End If
 
                             .WinsServerList.Add(winsServer.Copy())

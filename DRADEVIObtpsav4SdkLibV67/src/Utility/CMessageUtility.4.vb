@@ -75,37 +75,37 @@ Namespace Utility
                 ' Panel.
                 xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay")
                 If xmlNode IsNot Nothing Then
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AddressType")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AddressType/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.FaxDisplay.AddressType = xmlNode.Value
                     End If
 
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeReceiveDisplay/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.FaxDisplay.AutoChangeReceiveDisplay = xmlNode.Value
                     End If
 
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/AutoChangeSendDisplay/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.FaxDisplay.AutoChangeSendDisplay = xmlNode.Value
                     End If
 
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Display")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Display/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.FaxDisplay.Display = xmlNode.Value
                     End If
 
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Page")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/Page/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.FaxDisplay.Page = xmlNode.Value
                     End If
 
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/SearchKey")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/SearchKey/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.FaxDisplay.SearchKey = xmlNode.Value
                     End If
 
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/WellUse")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/FaxDisplay/WellUse/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.FaxDisplay.WellUse = xmlNode.Value
                     End If
@@ -113,17 +113,17 @@ Namespace Utility
 
                 xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode")
                 If xmlNode IsNot Nothing Then
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Copy")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Copy/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.InitialMode.CopyInfo = xmlNode.Value
                     End If
 
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Fax")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Fax/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.InitialMode.Fax = xmlNode.Value
                     End If
 
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Scan")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/InitialMode/Scan/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.InitialMode.Scan = xmlNode.Value
                     End If
@@ -131,15 +131,15 @@ Namespace Utility
 
                 xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset")
                 If xmlNode IsNot Nothing Then
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Direction")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Direction/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.NextJobReset.Direction = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Send")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Send/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.NextJobReset.Send = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Staple")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/NextJobReset/Staple/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.NextJobReset.Staple = xmlNode.Value
                     End If
@@ -147,23 +147,23 @@ Namespace Utility
 
                 xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay")
                 If xmlNode IsNot Nothing Then
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/AddressTypeDisplay/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.ScanDisplay.AddressTypeDisplay = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Display")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Display/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.ScanDisplay.Display = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Page")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/Page/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.ScanDisplay.Page = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/SearchKey")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/SearchKey/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.ScanDisplay.SearchKey = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/WellUse")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/ScanDisplay/WellUse/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.ScanDisplay.WellUse = xmlNode.Value
                     End If
@@ -171,15 +171,15 @@ Namespace Utility
 
                 xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset")
                 If xmlNode IsNot Nothing Then
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/DefaultInfo/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.SystemAutoReset.DefaultInfo = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Enable")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Enable/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.SystemAutoReset.Enable = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Time")
+                    xmlNode = xmlDoc.SelectSingleNode("//Panel/SystemAutoReset/Time/text()")
                     If xmlNode IsNot Nothing Then
                         Panel.SystemAutoReset.Time = xmlNode.Value
                     End If
@@ -244,8 +244,15 @@ Namespace Utility
 
                 Dim xmlSoftkeySetting As XmlNodeList = xmlDoc.SelectNodes("//SoftKeySetting/SoftkeyList/Softkey")
                 If xmlSoftkeySetting IsNot Nothing Then
+                    Dim oldSoftKeySetting As CSoftKeySetting = Panel.SoftKeySetting
                     Panel.SoftKeySetting = Nothing
                     Panel.SoftKeySetting = New CSoftKeySetting
+                    If oldSoftKeySetting IsNot Nothing Then
+                        Panel.SoftKeySetting.SlideMenu = oldSoftKeySetting.SlideMenu
+                        Panel.SoftKeySetting.Tenkey = oldSoftKeySetting.Tenkey
+                        Panel.SoftKeySetting.ZoomDisplay = oldSoftKeySetting.ZoomDisplay
+                        Panel.SoftKeySetting.SlideMenuTheme = oldSoftKeySetting.SlideMenuTheme
+                    End If
 
                     Dim node As XmlElement
                     Dim softKey As Parameter.CSoftKey
@@ -504,22 +511,21 @@ Namespace Utility
                 For Each xmlNode In xmlNodeList
                     Dim openapiApp As Parameter.CGroupAffiliationApp = New Parameter.CGroupAffiliationApp
 
-                    ' The element list and the text list share idx. So each AppId that is present
-                    ' must have text, and the entries must all include it or all omit it. When
-                    ' Item(idx) finds nothing, the field keeps the value it got from New.
-                    xmlNodeOpenapiApp = xmlNode.SelectNodes("//GroupAffiliationApp/AppId", xmlNamespace).Item(idx)
+                    ' Each child is read from this GroupAffiliationApp; a missing or empty one leaves the
+                    ' field at the value it got from New.
+                    xmlNodeOpenapiApp = xmlNode.SelectSingleNode("AppId/text()", xmlNamespace)
                     If xmlNodeOpenapiApp IsNot Nothing Then
-                        openapiApp.AppId = xmlNode.SelectNodes("//GroupAffiliationApp/AppId/text()", xmlNamespace).Item(idx).Value
+                        openapiApp.AppId = xmlNode.SelectSingleNode("AppId/text()", xmlNamespace).Value
                     End If
 
-                    xmlNodeOpenapiApp = xmlNode.SelectNodes("//GroupAffiliationApp/AppName", xmlNamespace).Item(idx)
+                    xmlNodeOpenapiApp = xmlNode.SelectSingleNode("AppName/text()", xmlNamespace)
                     If xmlNodeOpenapiApp IsNot Nothing Then
-                        openapiApp.AppName = xmlNode.SelectNodes("//GroupAffiliationApp/AppName/text()", xmlNamespace).Item(idx).Value
+                        openapiApp.AppName = xmlNode.SelectSingleNode("AppName/text()", xmlNamespace).Value
                     End If
 
-                    xmlNodeOpenapiApp = xmlNode.SelectNodes("//GroupAffiliationApp/AppGroupIndex", xmlNamespace).Item(idx)
+                    xmlNodeOpenapiApp = xmlNode.SelectSingleNode("AppGroupIndex/text()", xmlNamespace)
                     If xmlNodeOpenapiApp IsNot Nothing Then
-                        openapiApp.AppGroupIndex = xmlNode.SelectNodes("//GroupAffiliationApp/AppGroupIndex/text()", xmlNamespace).Item(idx).Value
+                        openapiApp.AppGroupIndex = xmlNode.SelectSingleNode("AppGroupIndex/text()", xmlNamespace).Value
                     End If
 
                     GroupAffiliationAppList.Add(openapiApp)

@@ -248,7 +248,7 @@ Partial Public Class CMessageUtility
 
         Try
             i = 0
-            ftsl = xmlDoc.SelectNodes("//OutputTrayStatusList/FeedTrayStatus")
+            ftsl = xmlDoc.SelectNodes("//FeedTrayStatusList/FeedTrayStatus")
             ' The caller's reference is replaced before the loop, so on failure it holds the
             ' partly filled new list, not the old one.
             FeedTrayStatusList = Nothing
@@ -308,7 +308,7 @@ Partial Public Class CMessageUtility
 
         Try
             i = 0
-            otsl = xmlDoc.SelectNodes("//Toner/TonerStatusList/OutputTrayStatus")
+            otsl = xmlDoc.SelectNodes("//OutputTrayStatusList/OutputTrayStatus")
             OutputTrayStatusList = Nothing
             ' The caller's list is replaced before reading, so on False it holds only the entries
             ' added before the failure.

@@ -536,9 +536,6 @@ Namespace Utility
                     SendJobInf.ScanConfiguration.IsThick = False
                     SendJobInf.ScanConfiguration.IsNegPosReverse = False
                     SendJobInf.ScanConfiguration.IsNoImageAreaErase = False
-                    ' Returning here means SendConfiguration below is read only when the reply has
-                    ' no ScanConfiguration.
-                    Return True
                 Else
                     Return False
                 End If
@@ -731,11 +728,10 @@ Namespace Utility
 
                         'トータルカウンターリスト
                         'ノードが存在するかどうか
-                        node = doc.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterList")
-                        ' The existence check is document-wide. If any AuthCounter in the reply
-                        ' has a TotalCounterList, this user's list is rebuilt from scratch.
-                        ' Otherwise the user's existing list is kept unchanged. The Copy, Print,
-                        ' ScanFax and Other lists below follow the same rule.
+                        node = n.SelectSingleNode("TotalCounterList")
+                        ' The existence check is made on this AuthCounter. If it has a TotalCounterList, this
+                        ' user's list is rebuilt from scratch. Otherwise the user's existing list is kept
+                        ' unchanged. The Copy, Print, ScanFax and Other lists below follow the same rule.
                         If node IsNot Nothing Then
 
                             '既存があれば一度初期化
@@ -744,15 +740,12 @@ Namespace Utility
                             counter.TotalCounterList = New CTypeCounterCollection
 
                             'ノードオブジェクト
-                            listNode = doc.SelectNodes("//AuthCounterList/AuthCounter/TotalCounterList").Item(recordCounter)
+                            listNode = node
                             '利用者別カウンター一覧の取得
                             recordCounter_indide = 0
-                            ' listNode is the recordCounter-th TotalCounterList in the whole
-                            ' reply, so it is this user's only if every AuthCounter carries one.
-                            ' If there are fewer, listNode is Nothing and the loop throws, and the
-                            ' call returns 0. The loop walks child nodes, and children without a
-                            ' Type element are skipped. A child with Type but no Count throws the
-                            ' same way.
+                            ' listNode is this AuthCounter's TotalCounterList. The loop walks child nodes, and
+                            ' children without a Type element are skipped. A child with Type but no Count throws,
+                            ' and the call returns 0.
                             For Each n2 As XmlNode In listNode
                                 If n2.SelectSingleNode("Type") Is Nothing Then
                                     Continue For
@@ -771,7 +764,7 @@ Namespace Utility
 
                         'コピーカウンターリスト
                         'ノードが存在するかどうか
-                        node = doc.SelectSingleNode("//AuthCounterList/AuthCounter/CopyCounterList")
+                        node = n.SelectSingleNode("CopyCounterList")
                         If node IsNot Nothing Then
 
                             '既存があれば一度初期化
@@ -780,7 +773,7 @@ Namespace Utility
                             counter.CopyCounterList = New CTypeCounterCollection
 
                             'ノードオブジェクト
-                            listNode = doc.SelectNodes("//AuthCounterList/AuthCounter/CopyCounterList").Item(recordCounter)
+                            listNode = node
                             '利用者別カウンター一覧の取得
                             recordCounter_indide = 0
                             For Each n2 As XmlNode In listNode
@@ -801,7 +794,7 @@ Namespace Utility
 
                         'プリントカウンターリスト
                         'ノードが存在するかどうか
-                        node = doc.SelectSingleNode("//AuthCounterList/AuthCounter/PrintCounterList")
+                        node = n.SelectSingleNode("PrintCounterList")
                         If node IsNot Nothing Then
 
                             '既存があれば一度初期化
@@ -810,7 +803,7 @@ Namespace Utility
                             counter.PrintCounterList = New CTypeCounterCollection
 
                             'ノードオブジェクト
-                            listNode = doc.SelectNodes("//AuthCounterList/AuthCounter/PrintCounterList").Item(recordCounter)
+                            listNode = node
                             '利用者別カウンター一覧の取得
                             recordCounter_indide = 0
                             For Each n2 As XmlNode In listNode
@@ -831,7 +824,7 @@ Namespace Utility
 
                         'ScanFaxカウンターリスト
                         'ノードが存在するかどうか
-                        node = doc.SelectSingleNode("//AuthCounterList/AuthCounter/ScanFaxCounterList")
+                        node = n.SelectSingleNode("ScanFaxCounterList")
                         If node IsNot Nothing Then
 
                             '既存があれば一度初期化
@@ -840,7 +833,7 @@ Namespace Utility
                             counter.ScanFaxCounterList = New CTypeCounterCollection
 
                             'ノードオブジェクト
-                            listNode = doc.SelectNodes("//AuthCounterList/AuthCounter/ScanFaxCounterList").Item(recordCounter)
+                            listNode = node
                             '利用者別カウンター一覧の取得
                             recordCounter_indide = 0
                             For Each n2 As XmlNode In listNode
@@ -860,20 +853,20 @@ Namespace Utility
                         End If
 
                         'Nin1使用率(Total)
-                        node = doc.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/Nin1TotalRate")
+                        node = n.SelectSingleNode("TotalCounterData/Nin1TotalRate")
                         If node IsNot Nothing Then
-                            counter.TotalCounterData.Nin1TotalRate = node.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/Nin1TotalRate").InnerText
+                            counter.TotalCounterData.Nin1TotalRate = node.InnerText
                         End If
 
                         '両面使用率(DuplexTotal)
-                        node = doc.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/DuplexTotalRate")
+                        node = n.SelectSingleNode("TotalCounterData/DuplexTotalRate")
                         If node IsNot Nothing Then
-                            counter.TotalCounterData.DuplexTotalRate = node.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterData/DuplexTotalRate").InnerText
+                            counter.TotalCounterData.DuplexTotalRate = node.InnerText
                         End If
 
                         'オタカウンターリスト
                         'ノードが存在するかどうか
-                        node = doc.SelectSingleNode("//AuthCounterList/AuthCounter/OtherCounterList")
+                        node = n.SelectSingleNode("OtherCounterList")
                         If node IsNot Nothing Then
 
                             '既存があれば一度初期化
@@ -882,7 +875,7 @@ Namespace Utility
                             counter.OtherCounterList = New CTypeCounterCollection
 
                             'ノードオブジェクト
-                            listNode = doc.SelectNodes("//AuthCounterList/AuthCounter/OtherCounterList").Item(recordCounter)
+                            listNode = node
                             '利用者別カウンター一覧の取得
                             recordCounter_indide = 0
                             For Each n2 As XmlNode In listNode
@@ -903,8 +896,7 @@ Namespace Utility
                         counter = Nothing
                     End If
                     ' Advanced for every AuthCounter, including users skipped because they are not
-                    ' in htuserList, so the positional lookups for AuthNo and the counter lists
-                    ' stay aligned with n.
+                    ' in htuserList, so the positional lookup for AuthNo stays aligned with n.
                     recordCounter = recordCounter + 1
                 Next
 

@@ -550,10 +550,10 @@ Namespace Utility
                             ' from x. Item returns Nothing when i is past the end.
                             dnsServer.Index = isNullStr(x.SelectNodes("//Server/Index/text()", nsmgr).Item(i))
                             dnsServer.IpAddress = isNullStr(x.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(i))
-                            If x.SelectNodes("//Server/Priority/text()", nsmgr).Item(i) Is Nothing Then
+                            If x.SelectSingleNode("Priority/text()", nsmgr) Is Nothing Then
                                 'Priorityが送られてこない場合があるのでその場合は何もしない
                             Else
-                                dnsServer.Priority = isNullStr(x.SelectNodes("//Server/Priority/text()", nsmgr).Item(i))
+                                dnsServer.Priority = isNullStr(x.SelectSingleNode("Priority/text()", nsmgr))
                             End If
                             .DNSServerList.Add(dnsServer.Copy)
                             i += 1
