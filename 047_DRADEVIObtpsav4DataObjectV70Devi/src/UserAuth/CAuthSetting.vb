@@ -281,6 +281,8 @@ Namespace UserAuth
                 .AuthDataSearch = AuthDataSearch.Copy, _
                 .StrengthenAuthSetting = StrengthenAuthSetting.Copy, _
                 .ServerEditFlag = ServerEditFlag, _
+                .ServerDetailEditFlag = ServerDetailEditFlag, _
+                .ServerDownEditFlag = ServerDownEditFlag, _
                 .ExtensionServerEditFlag = ExtensionServerEditFlag, _
                 .JobExecutionEditFlag = JobExecutionEditFlag, _
                 .ServerGroupSetting = ServerGroupSetting.Copy _
