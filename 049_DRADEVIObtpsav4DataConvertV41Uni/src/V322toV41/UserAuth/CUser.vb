@@ -37,9 +37,9 @@ Namespace V322toV41.UserAuth
 
             '保存を行わなかった件数をスキップ
             With destList
-                ' Runs only while intStartIndex is below the last index. For example, with Count 5
-                ' and a start of 4, nothing is converted and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Runs only while intStartIndex is at or below the last index. For example, with
+                ' Count 5 and a start of 5, nothing is converted and 0 is returned.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' First pass: records, in order, the indexes of destination items from
                         ' intStartIndex onward that are marked Added or Changed. Those are the
@@ -60,14 +60,14 @@ Namespace V322toV41.UserAuth
                     '保存を実行
                     If intCounter > 0 Then
                         ' Second pass: the n-th source item flagged Added, Changed or Deleted
-                        ' overwrites the n-th recorded slot. There must not be more flagged source
-                        ' items than recorded slots, or intDestIndexBuff(intRet) goes out of
-                        ' range.
+                        ' overwrites the n-th recorded slot. Flagged source items past the last
+                        ' recorded slot are left out.
                         For Each objSource As DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.CUserInfo In sourceList
                             Select Case objSource.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                      DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                    If intRet >= intCounter Then Exit For
                                     CUser.ConvertItem(objSource, destList.Item(intDestIndexBuff(intRet)))
                                     intRet += 1
                             End Select
