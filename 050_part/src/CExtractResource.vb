@@ -221,7 +221,7 @@ Public Class CExtractResource
         End If
         Dim i As Integer
         For i = 0 To _array.Length - 1
-            _array(i) = """" & _array(i) & """"
+            _array(i) = """" & Replace(_array(i), """", """""") & """"
         Next
     End Sub
 
