@@ -143,11 +143,11 @@ Namespace Utility
         Private Sub LoadMfpRange()
             Dim LocalKey As RegistryKey = Registry.LocalMachine
             ' The root key must exist under HKLM.
-            Dim regRootKey As RegistryKey = LocalKey.OpenSubKey(m_RootRegistry)
+            Using regRootKey As RegistryKey = LocalKey.OpenSubKey(m_RootRegistry)
 
             ' Ranges from every subkey are pooled into one set of lists.
             For Each regApp As String In regRootKey.GetSubKeyNames
-                Dim appKey As RegistryKey = regRootKey.OpenSubKey(regApp)
+                Using appKey As RegistryKey = regRootKey.OpenSubKey(regApp)
 
                 If appKey IsNot Nothing Then
                     Dim rangeString As String
@@ -172,7 +172,9 @@ Namespace Utility
 
                     Next
                 End If
+                End Using
             Next
+            End Using
         End Sub
 
         Private Enum ValueType
