@@ -50,9 +50,9 @@ Public Class CTrack
         Dim intDestCnt As Integer = 0
 
         With destList
-            ' Only runs when at least two items lie from intStartIndex to the end of destList. For
-            ' example, with Count 5 and intStartIndex 4 nothing is copied and 0 is returned.
-            If (intStartIndex < .Count - 1) Then
+            ' Only runs when at least one item lies from intStartIndex to the end of destList. For
+            ' example, with Count 5 and intStartIndex 5 nothing is copied and 0 is returned.
+            If (intStartIndex < .Count) Then
 
                 '上位バージョンリスト内の追加・変更レコードインデックス位置を確保
                 For ii As Integer = intStartIndex To .Count - 1
@@ -81,8 +81,8 @@ Public Class CTrack
 
                                 ' Qualifying source items fill the recorded destination slots in
                                 ' order, so the first one goes to the first Add/Update position.
-                                ' The source must not hold more None/Add/Update items than slots
-                                ' were found.
+                                ' Once every slot is filled, the remaining items are left out.
+                                If intDestCnt >= intListCnt Then Exit For
                                 ConvertItem(elem, .Item(intPosList(intDestCnt)))
                                 intDestCnt += 1
 
