@@ -52,9 +52,9 @@ Namespace V30toV50.UserAuth
             Dim intDestCount As Integer = 0
 
             With destList
-                ' Nothing is written, and 0 is returned, unless intStartIndex is below the last
-                ' index of destList.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written, and 0 is returned, unless intStartIndex is at or below the
+                ' last index of destList.
+                If intStartIndex <= .Count - 1 Then
 
                     'まずは編集対象のIndexを取得する
                     For intInc = intStartIndex To .Count - 1
@@ -76,11 +76,12 @@ Namespace V30toV50.UserAuth
                         For Each oSource In sourceList
                             ' The n-th source entry flagged NoEdit, Add or Update fills the n-th
                             ' mapped destination slot. Entries with any other flag are skipped and
-                            ' use no slot. There must be no more such source entries than
-                            ' intEditCount.
+                            ' use no slot. Such source entries past the last mapped slot are left
+                            ' out.
                             Select Case oSource.EditFlag
                                 Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified       'v1.20.2232 2019/09/19.   add EEditFlag.Modified.
                                     '追加・更新・NoEdit分のみ
+                                    If intDestCount >= intEditCount Then Exit For
                                     CUser.ConvertItem(oSource, .Item(intMapIndex(intDestCount)), oAppOption)
                                     intDestCount += 1
                             End Select
