@@ -55,10 +55,10 @@ Namespace V31toV50.Address
             Dim targetCount As Integer = 0
             '/* 追加更新の対象となるデータを取得
             With destList
-                ' The scan runs only when intStartIndex is at most Count - 2. With Count 5, a
-                ' start of 3 scans indices 3 and 4, while a start of 4 or more scans nothing and 0
+                ' The scan runs only when intStartIndex is at most Count - 1. With Count 5, a
+                ' start of 3 scans indices 3 and 4, while a start of 5 or more scans nothing and 0
                 ' is returned.
-                If (intStartIndex < (.Count - 1)) Then
+                If (intStartIndex <= (.Count - 1)) Then
                     For intLoop = intStartIndex To (.Count - 1)
                         Select Case .Item(intLoop).EditFlag
                             Case v4O50Dev.Common.CEnumDefine.EEditFlag.Appended, v4O50Dev.Common.CEnumDefine.EEditFlag.Modified
@@ -81,10 +81,9 @@ Namespace V31toV50.Address
                                     v3O31Dev.Common.CEnumDefine.EEditFlag.Registered
                                     ' Same send-mode filter as CreateCollection, so skipped fax
                                     ' modes never take a target slot.
-                                    If IsEnableSendMode(temp) Then
-                                        ' The number of qualifying source entries must not exceed
-                                        ' targetCount. One more would index past the end of
-                                        ' targetIndex and throw.
+                                    If IsEnableSendMode(temp) AndAlso (intCounter < targetCount) Then
+                                        ' Qualifying source entries beyond targetCount are not
+                                        ' copied, since no target slot is left for them.
                                         ConvertItem(temp, .Item(targetIndex(intCounter)))
                                         intCounter = intCounter + 1
                                     End If
