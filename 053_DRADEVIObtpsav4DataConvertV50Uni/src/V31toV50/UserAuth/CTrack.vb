@@ -55,7 +55,7 @@ Namespace V31toV50.UserAuth
 				'        加工対象となる変換先コレクションに存在する編集フラグが「Noedit」ではない
 				'        変換先要素を対象とする
 				'
-				If (intStartIndex < .Count - 1) Then
+				If (intStartIndex < .Count) Then
 					' Collects, in order, the indexes of destination items flagged add or update;
 					' items with any other flag are skipped and left as they are.
 					For i As Integer = intStartIndex To .Count - 1
@@ -85,9 +85,9 @@ Namespace V31toV50.UserAuth
 									 V31.Device.Common.CEnumDefine.EEditFlag.Modified
 									' Sources are matched to the collected destination slots by
 									' position, not by TrackID. Each source flagged NoEdit, add or
-									' update takes the next slot, so there must be no more such
-									' sources than collected slots, or indexList throws
-									' IndexOutOfRangeException.
+									' update takes the next slot; once every slot is filled, the
+									' remaining sources are left out.
+									If updateSrcIndex >= indexCount Then Exit For
 									ConvertItem(sourceData, .Item(indexList(updateSrcIndex)))
 									updateSrcIndex = updateSrcIndex + 1
 							End Select
