@@ -61,9 +61,9 @@ Namespace V322toV50.Address
             Dim changeIndex() As Integer = Nothing
             Dim w_retcnt As Integer = 0
 
-            ' Nothing is converted unless intStartIndex is below Count - 1. An empty destList, or
-            ' a start index of Count - 1 or more, returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is converted unless intStartIndex is at most Count - 1. An empty destList, or
+            ' a start index of Count or more, returns 0.
+            If intStartIndex <= destList.Count - 1 Then
                 'データ追加部分に対応するソースデータがあるかチェックする（編集状態で判断）
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
@@ -93,13 +93,12 @@ Namespace V322toV50.Address
                                 DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 '送信方式が選択不可のものをインストール対象外とする（テキスト出力許可、ASF専用許可の場合のみ対象外なりうる）
-                                If IsEnableSendMode(w_source) Then
+                                If IsEnableSendMode(w_source) AndAlso w_retcnt < w_cnt Then
                                     'データ追加対象の変換
                                     DRADEVIO.bt.psa.v4.DataConvertV50.UnityToUnity.V322toV50.Address.CAbbr.ConvertItem(w_source, destList(changeIndex(w_retcnt)))
                                     ' w_retcnt is both the returned count and the position in
-                                    ' changeIndex. Because changeIndex has only w_cnt elements,
-                                    ' callers must provide at least as many slots as there are
-                                    ' qualifying source entries.
+                                    ' changeIndex. Once its w_cnt slots are filled, further
+                                    ' qualifying source entries are not moved.
                                     w_retcnt = w_retcnt + 1
                                 End If
                             Case Else
