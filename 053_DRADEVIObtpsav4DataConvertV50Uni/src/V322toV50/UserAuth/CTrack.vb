@@ -24,9 +24,9 @@ Public Class CTrack
     Dim intIndex As Integer = 0     ' トラックリストCollectionのPoint
     Dim intCount As Integer = 0     ' ToTalChangeトラックデータ のPoint
     With destList
-      ' Returns 0 without touching destList when intStartIndex is at or past its last index, so a
-      ' start on the final entry converts nothing.
-      If intStartIndex >= .Count - 1 Then
+      ' Returns 0 without touching destList when intStartIndex is past its last index. A start on
+      ' the final entry is still converted.
+      If intStartIndex > .Count - 1 Then
       Else
         '================================================================================
         ' ToUnityトラックデータ
@@ -51,8 +51,8 @@ Public Class CTrack
             ' is by position among qualifying items only.
             Select Case fromItem.EditFlag
               Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
-                ' The qualifying source items must be no more than the collected slots, since
-                ' objList is indexed by intCount.
+                ' Once every collected slot is filled, the remaining source items are left out.
+                If intCount >= intIndex Then Exit For
                 Call ConvertItem(fromItem, .Item(objList(intCount)))
                 intCount += 1
             End Select
