@@ -48,9 +48,9 @@ Namespace V322toV50.UserAuth
             Dim intCount As Integer = 0
 
             With destList
-                ' Nothing is moved unless intStartIndex is below .Count - 1. Otherwise the return
+                ' Nothing is moved unless intStartIndex is below .Count. Otherwise the return
                 ' value is 0 and destList is left as it was.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     'Count the element no need to be stored
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
@@ -67,9 +67,8 @@ Namespace V322toV50.UserAuth
                     If intDestNoCount > 0 Then
                         ' Source items are taken in collection order. Each one flagged none, new
                         ' or registered fills the next free slot, and items with any other flag
-                        ' are skipped without using a slot. objDestNo(j) must exist for every such
-                        ' item, so there have to be at least as many free slots as qualifying
-                        ' source items.
+                        ' are skipped without using a slot. Qualifying source items past the
+                        ' last free slot are left out.
                         For Each sourceFF As v4.DataObjectV322.Device.UserAuth.CUserInfo In sourceList
                             'if the status is Edited（ELEMENT_EDIT_FLAG_REGISTERED）or need not edit（ELEMENT_EDIT_FLAG_NOT_UPDATE） then update
                             Select Case sourceFF.EditFlag
@@ -79,6 +78,7 @@ Namespace V322toV50.UserAuth
 
                                     ' ConvertItem writes into the existing slot object, so any
                                     ' field it does not set keeps the slot's old value.
+                                    If j >= intDestNoCount Then Exit For
                                     ConvertItem(sourceFF, .Item(objDestNo(j)), oAppOption)
                                     j = j + 1
                             End Select
