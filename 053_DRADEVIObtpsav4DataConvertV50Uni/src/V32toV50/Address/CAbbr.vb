@@ -55,7 +55,7 @@ Namespace V32toV50.Address
             '¤Я╚╧д╧о┐нЁфЁфейеєейеабрЁСбѕ╩вр│╟═йўё╕╩ш╓╚╓╓йускеае│осерБ▐╩т╥ё
             With destList
                 ' еЇе╟еєе╟едеєесеєее╟едеєесеєе╟ес╩Ё +1ужөс
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     ' This collects, in order, the indices of destination entries from
                     ' intStartIndex on whose EditFlag is ADD or EDIT. Entries with any other flag
                     ' are passed over and never overwritten.
@@ -95,6 +95,7 @@ Namespace V32toV50.Address
                                     ' ╩вр╒╝╩╒╩ц¤╪╩ц╜ип╧╩вр╒╝╩╒╩ц§╪
                                     If (IsEnableSendMode(source) = True) Then
                                         ' ╩вр╒╝╩╒╩ц§╪╩ц╟Ёе"╔╟─гхё≡Ф
+                                        If intPosition >= lngUpdIndex.Length Then Exit For
                                         ConvertItem(source, .Item(lngUpdIndex(intPosition)))
                                         ' ╩Ё╠╫е╤еєе╟едеєес +1
                                         intPosition += 1
