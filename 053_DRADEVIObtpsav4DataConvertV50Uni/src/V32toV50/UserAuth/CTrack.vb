@@ -21,9 +21,9 @@ Namespace V32toV50.UserAuth
             Dim indexCount As Integer = 0
             Dim count As Integer = 0
             With destList
-                ' The move runs only when intStartIndex is below Count - 1. With Count 5 and
-                ' intStartIndex 4 nothing is moved and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' The move runs only when intStartIndex is below Count. With Count 5 and
+                ' intStartIndex 4 only the last entry is considered.
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         'コントロール削除時にDestが初期化されているため
                         Select Case .Item(i).EditFlag
@@ -45,8 +45,8 @@ Namespace V32toV50.UserAuth
                     If indexCount > 0 Then
                         ' Source items flagged None, Add or Modify are paired with the collected
                         ' slots in order. The first such item goes to arrIndex(0), the next to
-                        ' arrIndex(1), and so on. There must be no more of them than collected
-                        ' slots.
+                        ' arrIndex(1), and so on. Once every slot is filled, the rest are left
+                        ' out.
                         For Each item As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CTrackInfo In sourceList
                             Select Case item.EditFlag
                                 Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
@@ -60,6 +60,7 @@ Namespace V32toV50.UserAuth
                             End Select
                             ' The existing target entry is overwritten in place rather than
                             ' replaced, so destList keeps the same objects.
+                            If count >= indexCount Then Exit For
                             ConvertItem(item, .Item(arrIndex(count)))
                             count += 1
                         Next
