@@ -39,9 +39,8 @@ Namespace V345toV50.Address
 			Dim intEditFilgArray() As Integer = Nothing
 			Dim desCnt As Integer = 0
 
-			' Nothing is changed and 0 is returned unless intStartIndex is below destList.Count -
-			' 1.
-			If intStartIndex < destList.Count - 1 Then
+			' Nothing is changed and 0 is returned unless intStartIndex is below destList.Count.
+			If intStartIndex < destList.Count Then
 				' Target slots are collected first. Example: flags None, Add, Modified, None at
 				' indexes 1 to 4 with intStartIndex 1 give slots 2 and 3. Two qualifying sources
 				' then fill 2 and 3, and the result is 2.
@@ -64,14 +63,13 @@ Namespace V345toV50.Address
 							Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, _
 							 DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified, _
 							 DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
-								If Not IsEnableSendMode(source) Then
+								If Not IsEnableSendMode(source) OrElse desCnt >= intEditFilgCnt Then
 									Continue For
 								End If
-								' Each qualifying source takes the next slot, so there must be no
-								' more qualifying sources than collected slots, or
-								' intEditFilgArray is indexed past its end and throws. The slot
-								' already holds an object, so ConvertItem writes into it rather
-								' than creating one.
+								' Each qualifying source takes the next slot. Once every collected
+								' slot is filled, further sources are skipped. The slot already
+								' holds an object, so ConvertItem writes into it rather than
+								' creating one.
 								ConvertItem(source, destList(intEditFilgArray(desCnt)))
 								desCnt += 1
 						End Select
