@@ -29,9 +29,9 @@ Namespace V345toV50.UserAuth
             intChangeCount = 0
             Dim j As Integer = 0
             With destList
-                ' When intStartIndex is at or beyond the last index of destList, nothing is
+                ' When intStartIndex is beyond the last index of destList, nothing is
                 ' converted and 0 is returned.
-                If (intStartIndex < (.Count - 1)) Then
+                If (intStartIndex <= (.Count - 1)) Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -47,14 +47,15 @@ Namespace V345toV50.UserAuth
                         Dim TargetItem As v4.DataObjectV345.Device.UserAuth.CTrackInfo
 
                         ' The n-th source record with None, Add or Modify overwrites the n-th
-                        ' collected destination entry. The source must not hold more such records
-                        ' than intChangeCount, or idxList(j) throws IndexOutOfRangeException.
-                        ' Records with any other flag are skipped and use up no slot.
+                        ' collected destination entry; once all intChangeCount entries are filled,
+                        ' the remaining records are left out. Records with any other flag are
+                        ' skipped and use up no slot.
                         For Each TargetItem In sourceList
                             Select Case TargetItem.EditFlag
                                 Case v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If j >= intChangeCount Then Exit For
                                     CTrack.ConvertItem(TargetItem, .Item(idxList(j)))
                                     j = j + 1
                             End Select
