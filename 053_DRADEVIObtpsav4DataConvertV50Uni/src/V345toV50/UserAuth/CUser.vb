@@ -63,10 +63,10 @@ Namespace V345toV50.UserAuth
 
             With destList
                 '©ãŽãŽ ©ãŽ ©ãŽãŸãŽãŽãŽãŽãŽãŽ
-                If intStartIndex < destList.Count - 1 Then
+                If intStartIndex <= destList.Count - 1 Then
                     ' This collects the positions of destination items flagged Edited or Added,
                     ' from intStartIndex on, as the slots to write into in order. The block runs
-                    ' only when intStartIndex is below the last index, so a start at or past the
+                    ' only when intStartIndex is at or below the last index, so a start past the
                     ' last item returns 0.
                     For intIndex = intStartIndex To destList.Count - 1
                         Select Case .Item(intIndex).EditFlag
@@ -85,6 +85,7 @@ Namespace V345toV50.UserAuth
                         ' This runs only when at least one slot was found; with no slots, no
                         ' source item is touched and 0 is returned.
                         For Each objSource In sourceList
+                            If intCount >= intUpdateCount Then Exit For
                             Select Case objSource.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified, _
