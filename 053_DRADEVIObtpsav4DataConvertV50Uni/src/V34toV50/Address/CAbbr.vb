@@ -77,9 +77,9 @@ Namespace V34toV50.Address
             '準備
             With destList
 
-                ' Nothing is collected and 0 is returned unless intStartIndex is below Count - 1.
-                ' An empty list, or a start at the last entry, leaves destList untouched.
-                If (intStartIndex < .Count - 1) Then
+                ' Nothing is collected and 0 is returned unless intStartIndex is below Count.
+                ' An empty list, or a start past the last entry, leaves destList untouched.
+                If (intStartIndex < .Count) Then
                     '更新を行う処理を抽出
                     For pntCnt = intStartIndex To .Count - 1
 
@@ -107,12 +107,11 @@ Namespace V34toV50.Address
                                      DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '送信モードが有効なものかどうか確認
-                                    If (IsEnableSendMode(item)) Then
-                                        ' Rule: eligible source entries must not outnumber the
-                                        ' collected slots, because moveIndex is not checked
-                                        ' against insertCount. The slot entry already exists, so
-                                        ' ConvertItem overwrites its fields, EditFlag included,
-                                        ' instead of creating a new entry.
+                                    If (IsEnableSendMode(item)) AndAlso (moveIndex < insertCount) Then
+                                        ' Eligible source entries beyond the collected slots are
+                                        ' not moved. The slot entry already exists, so ConvertItem
+                                        ' overwrites its fields, EditFlag included, instead of
+                                        ' creating a new entry.
                                         ConvertItem(item, .Item(insertIndexs(moveIndex)))
                                         ' moveIndex advances only for converted entries, so
                                         ' skipped send modes leave no empty slot between filled
