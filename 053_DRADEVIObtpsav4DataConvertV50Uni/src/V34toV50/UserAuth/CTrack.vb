@@ -63,6 +63,7 @@ Namespace V34toV50.UserAuth
                                 ' Source items are paired by order. The n-th source item flagged
                                 ' None, ReadOnly or Reference fills the n-th Add or Update entry
                                 ' collected above, so the order of both lists matters.
+                                If intresult >= intCounter Then Exit For
                                 ConvertItem(item, .Item(intNewIndexes(intresult)))
                                 intresult += 1
                         End Select
