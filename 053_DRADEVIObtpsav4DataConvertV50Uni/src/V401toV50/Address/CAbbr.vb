@@ -46,9 +46,9 @@ Namespace V401toV50.Address
             Dim arrIndex() As Integer = Nothing
             With destList
                 j = 0
-                ' The scan runs only when intStartIndex is below the last index of destList.
+                ' The scan runs only when intStartIndex is not past the last index of destList.
                 ' Otherwise nothing is converted and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     'Create a array contain index of item need convert
                     For i = intStartIndex To .Count - 1
                         ' Only entries flagged Add or Update receive converted data, and their
@@ -70,8 +70,8 @@ Namespace V401toV50.Address
                         j = 0
                         ' Entries are paired by position: the n-th qualifying source entry is
                         ' written into the n-th flagged destination entry. Both lists must
-                        ' therefore hold them in the same order, and the source must not hold more
-                        ' qualifying entries than arrIndex has slots.
+                        ' therefore hold them in the same order. Qualifying entries beyond the
+                        ' slots in arrIndex are not converted.
                         For Each item As DataV401.CAbbr In sourceList
                             Select Case item.EditFlag
                                 ' Source entries with any other edit flag are skipped and do not
@@ -81,7 +81,7 @@ Namespace V401toV50.Address
                                     DataV401Common.CEnumDefine.EEditFlag.Modified
                                     ' Fax-type entries are skipped here as in CreateCollection, so
                                     ' they use up no slot either.
-                                    If IsEnableSendMode(item) Then
+                                    If IsEnableSendMode(item) AndAlso j < arrIndex.Length Then
                                         ' The existing destination object is passed, so
                                         ' ConvertItem overwrites its fields in place instead of
                                         ' creating a new entry.
