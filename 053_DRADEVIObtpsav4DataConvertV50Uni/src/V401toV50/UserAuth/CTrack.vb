@@ -59,10 +59,10 @@ Namespace V401toV50.UserAuth
             Dim intCnt As Integer = 0
 
             With destList
-                ' Nothing is written and 0 is returned unless intStartIndex is below the last
-                ' index of destList, that is, unless at least two entries lie from intStartIndex
+                ' Nothing is written and 0 is returned unless intStartIndex is a valid index
+                ' of destList, that is, unless at least one entry lies from intStartIndex
                 ' on.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
 
                         ' Collects the indexes of entries flagged Edit or Move, in ascending
@@ -89,10 +89,11 @@ Namespace V401toV50.UserAuth
                                     DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                     DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Each written source takes the next collected slot in order
-                                    ' and is converted into that existing object, so qualifying
-                                    ' sources must not outnumber the slots. Example: start 2,
-                                    ' Count 6, Edit at 3 and Move at 5, two Add sources: they land
-                                    ' in items 3 and 5.
+                                    ' and is converted into that existing object; once every slot
+                                    ' is filled, the rest are left out. Example: start 2, Count 6,
+                                    ' Edit at 3 and Move at 5, two Add sources: they land in items
+                                    ' 3 and 5.
+                                    If intCnt >= intDestIndexCnt Then Exit For
                                     ConvertItem(source, .Item(intDestIndexList(intCnt)))
                                     intCnt += 1
                             End Select
