@@ -36,7 +36,7 @@ Public Class CUser
         intListCount = 0
 
         'çXêVï™ÇÃåüçı
-        If intStartIndex < (destList.Count - 1) Then
+        If intStartIndex <= (destList.Count - 1) Then
             'ïœçXÇ÷ÇÃÉZÉbÉgêîÇÃåvéZ
             For intIndex = intStartIndex To destList.Count - 1
                 ' Only destination entries flagged Add or Update become slots. Their indices are
@@ -54,9 +54,8 @@ Public Class CUser
             If intListCount > 0 Then
                 Dim source As DRADEVIO.bt.psa.v4.DataObjectV401.Device.UserAuth.CUserInfo
 
-                ' Source users flagged Add, Update or None fill the slots pairwise in order. Their
-                ' number must not exceed the slot count, because objList holds exactly
-                ' intListCount indices.
+                ' Source users flagged Add, Update or None fill the slots pairwise in order. Those
+                ' past the last slot are left out.
                 For Each source In sourceList
                     Select Case source.EditFlag
                         Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -64,6 +63,7 @@ Public Class CUser
                              DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' intCount starts at zero by default. It is both the next slot
                             ' position and the value returned.
+                            If intCount >= intListCount Then Exit For
                             ConvertItem(source, destList.Item(objList(intCount)), oAppOption)
                             intCount = intCount + 1
                         Case Else
