@@ -45,7 +45,7 @@ Namespace V40toV50.Address
 
 			With destList
 				Dim intIndex As Integer
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex < .Count Then
 					For intIndex = intStartIndex To .Count - 1
 						Select Case .Item(intIndex).EditFlag
 							Case V50.Device.Common.CEnumDefine.EEditFlag.Appended, V50.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -68,7 +68,7 @@ Namespace V40toV50.Address
 								Case V40.Device.Common.CEnumDefine.EEditFlag.Appended, V40.Device.Common.CEnumDefine.EEditFlag.Modified, V40.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' A skipped send mode uses up no slot, so the next convertible
                                     ' entry takes that slot instead.
-                                    If IsEnableSendMode(sourceItem) Then
+                                    If IsEnableSendMode(sourceItem) AndAlso intAbbrIndex < intDestCount Then
                                         ConvertItem(sourceItem, .Item(intDestList(intAbbrIndex)))
                                         intAbbrIndex = intAbbrIndex + 1
                                     End If
