@@ -39,9 +39,9 @@ Namespace V40toV50.UserAuth
             '変換し、コピー先リストに格納する
             With destList
 
-                ' This runs only when at least two entries exist from intStartIndex onward. When
-                ' intStartIndex is the last index or beyond, nothing is written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' This runs only when at least one entry exists from intStartIndex onward. When
+                ' intStartIndex is beyond the last index, nothing is written and 0 is returned.
+                If intStartIndex <= .Count - 1 Then
 
                     'コピー先の該当INDEX保持
                     'コピー先の追加・修正した項目の直前回とする
@@ -68,9 +68,8 @@ Namespace V40toV50.UserAuth
 
                         ' Each source entry flagged None, Modify or Delete takes the next slot in
                         ' list order, so the target keeps the source's order. Entries with any
-                        ' other flag are skipped and take no slot. The source must hold no more
-                        ' such entries than there are slots, or the read of intSourceIndex runs
-                        ' past its end and throws.
+                        ' other flag are skipped and take no slot. Once every slot is filled, the
+                        ' remaining entries are left out.
                         For Each source As DataObjectV40.Device.UserAuth.CTrackInfo In sourceList
                             '順番に追加・変更項目にセット
                             '順番にセットすることによりユーザータイム順を保持
@@ -81,6 +80,7 @@ Namespace V40toV50.UserAuth
                                     '引継ぐ情報の集計はGetHoldTrackCollerction関数で実施済
 
                                     'コピー先の変換
+                                    If indexOfSource >= intCount Then Exit For
                                     ConvertItem(source, _
                                         destList.Item(intSourceIndex(indexOfSource)))
 
