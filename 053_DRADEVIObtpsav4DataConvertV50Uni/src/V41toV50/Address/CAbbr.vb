@@ -57,7 +57,7 @@ Public Class CAbbr
         ' intStartIndex onward whose EditFlag is Add or Update are used, in list order. The return
         ' value is how many slots were filled.
         With destList
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
 
                 '作成するコレクションのインデックスの取得
                 For i = intStartIndex To (.Count - 1)
@@ -83,7 +83,7 @@ Public Class CAbbr
                             ' send mode passes the check. The first such source fills the first
                             ' writable slot, the next one the second, and so on.
                             Case 0, 1, 3
-                                If IsEnableSendMode(source) = True Then
+                                If j < iCount AndAlso IsEnableSendMode(source) = True Then
                                     ' ConvertItem writes into the existing slot object because
                                     ' dest is not Nothing.
                                     ConvertItem(source, .Item(aryIndex(j)))
