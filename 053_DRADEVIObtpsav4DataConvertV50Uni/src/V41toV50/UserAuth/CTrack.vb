@@ -50,9 +50,9 @@ Namespace V41toV50.UserAuth
             iAddCount = 0
             iIndexAdd = 0
             With destList
-                ' Nothing is scanned when intStartIndex is the last index or beyond, so the
+                ' Nothing is scanned when intStartIndex is beyond the last index, so the
                 ' function then returns 0 and leaves destList unchanged.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For iIndex = intStartIndex To .Count - 1
                         Select Case destList(iIndex).EditFlag
                             Case V50Common.CEnumDefine.EEditFlag.Appended
@@ -81,6 +81,7 @@ Namespace V41toV50.UserAuth
                                 , V41Common.CEnumDefine.EEditFlag.Modified _
                                 , V41Common.CEnumDefine.EEditFlag.Deleted
                                     '変換
+                                    If iIndexAdd >= iAddCount Then Exit For
                                     ConvertItem(sourceItem, destList(iIndexArray(iIndexAdd)))
                                     iIndexAdd += 1
                                 Case Else
