@@ -31,9 +31,9 @@ Namespace V41toV50.UserAuth
             Dim addAndReplaceCount As Integer = 0
             Dim num As Integer = 0
             With destList
-                ' Nothing is moved and 0 is returned when intStartIndex is the last index or
-                ' beyond, because the test is strictly less than Count - 1.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is moved and 0 is returned when intStartIndex is beyond the last
+                ' index, because the test is less than or equal to Count - 1.
+                If intStartIndex <= (.Count - 1) Then
                     For idx As Integer = intStartIndex To (.Count - 1)
                         Select Case .Item(idx).EditFlag
                             Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -57,6 +57,7 @@ Namespace V41toV50.UserAuth
                                     ' ConvertItem fills the existing object, so the entry in
                                     ' destList changes in place. Its UserAuthData is kept unless
                                     ' the source uses card login.
+                                    If num >= addAndReplaceCount Then Exit For
                                     UserAuth.CUser.ConvertItem(source, destList(addAndReplaceIndexList(num)), oAppOption)
                                     num += 1
                             End Select
