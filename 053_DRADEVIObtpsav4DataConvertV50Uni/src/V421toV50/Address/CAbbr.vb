@@ -39,7 +39,7 @@ Namespace V421toV50.Address
 			Dim intDestCount As Integer = 0
 			' Source entries go into existing dest slots and nothing is appended. The return value
 			' tells the caller how many slots were used.
-			If intStartIndex < destList.Count - 1 Then
+			If intStartIndex <= destList.Count - 1 Then
 
 				' This gathers, in order, the positions at or after intStartIndex whose EditFlag
 				' is Add or Modify. Only these slots may be overwritten.
@@ -65,7 +65,7 @@ Namespace V421toV50.Address
 							Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, _
 								 DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
 
-								If IsEnableSendMode(item) Then
+								If IsEnableSendMode(item) AndAlso intDestCount < intCounter Then
 
 									' dest is not Nothing here, so ConvertItem overwrites the
 									' existing object in place and no new entry is created.
