@@ -53,6 +53,7 @@ Public Class CTrack
                             Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                     DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                     DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If intCount >= intTargetCount Then Exit For
                                 ConvertItem(sourceItem, destList(intTargetIndex(intCount)))
                                 ' intCount is both the next slot position and the result. For
                                 ' example, slots 2 and 5 with two qualifying items give a result
