@@ -33,9 +33,8 @@ Namespace V421toV50.UserAuth
             Dim aryIndex As Integer = 0
 
             With destList
-                ' The comparison is strict, so a start index at or beyond Count - 1 converts
-                ' nothing and returns 0.
-                If intStartIndex < (.Count - 1) Then
+                ' A start index beyond Count - 1 converts nothing and returns 0.
+                If intStartIndex <= (.Count - 1) Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -53,9 +52,9 @@ Namespace V421toV50.UserAuth
                         For Each source In sourceList
                             Select Case source.EditFlag
                                 Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
-                                    ' Each qualifying source consumes one collected position, so
-                                    ' the number of qualifying sources has to stay within
-                                    ' aryCount.
+                                    ' Each qualifying source consumes one collected position;
+                                    ' those past the last position are left out.
+                                    If aryIndex >= aryCount Then Exit For
                                     ConvertItem(source, .Item(ary(aryIndex)), oAppOption)
                                     aryIndex += 1
                             End Select
