@@ -33,14 +33,14 @@ Public Class CAbbr
         ' Fills rows that already exist in destList instead of adding rows. Rows from
         ' intStartIndex onward flagged Add or Replace are collected in order, then each eligible
         ' source entry overwrites the next collected row. Returns the number of rows filled. That
-        ' is 0 when no row qualifies or intStartIndex is not below destList.Count - 1.
+        ' is 0 when no row qualifies or intStartIndex is not below destList.Count.
         Dim ii As Integer
         ' Stays Nothing until the first ReDim Preserve, and is only read when addCnt > 0.
         Dim addList As Integer()
         Dim addCnt As Integer = 0
         Dim destIndex As Integer = 0
         'データ変換処理（内部メソッド）
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex < destList.Count Then
             '編集フラグが新規追加もしくは置換の行を検索
             For ii = intStartIndex To destList.Count - 1
                 ' Only Add and Replace rows take data. Rows with any other flag keep their
@@ -60,12 +60,12 @@ Public Class CAbbr
             If addCnt > 0 Then
                 ' Matching is by position, not by AbbrNo: the n-th eligible source entry goes into
                 ' the n-th collected row. Delete entries, entries with unlisted flags and entries
-                ' failing IsEnableSendMode use up no row. If eligible entries outnumber the
-                ' collected rows, addList(destIndex) throws IndexOutOfRangeException.
+                ' failing IsEnableSendMode use up no row. Eligible entries beyond the collected
+                ' rows are not moved.
                 For Each source As V422.Device.Address.CAbbr In sourceList
                     Select Case source.EditFlag
                         Case V422.Device.Common.CEnumDefine.EEditFlag.Appended
-                            If IsEnableSendMode(source) = True Then
+                            If IsEnableSendMode(source) = True AndAlso destIndex < addCnt Then
                                 ' The row is not Nothing here, so ConvertItem updates the existing
                                 ' row object instead of creating one.
                                 ConvertItem(source, destList(addList(destIndex)))
@@ -74,12 +74,12 @@ Public Class CAbbr
                         Case V422.Device.Common.CEnumDefine.EEditFlag.Deleted
                             'イベントが削除の時はデータ追加の必要なし
                         Case V422.Device.Common.CEnumDefine.EEditFlag.Registered
-                            If IsEnableSendMode(source) = True Then
+                            If IsEnableSendMode(source) = True AndAlso destIndex < addCnt Then
                                 ConvertItem(source, destList(addList(destIndex)))
                                 destIndex += 1
                             End If
                         Case V422.Device.Common.CEnumDefine.EEditFlag.Modified
-                            If IsEnableSendMode(source) = True Then
+                            If IsEnableSendMode(source) = True AndAlso destIndex < addCnt Then
                                 ConvertItem(source, destList(addList(destIndex)))
                                 destIndex += 1
                             End If
