@@ -23,9 +23,9 @@ Public Class CTrack
             Dim intMoveIndex() As Integer = Nothing
             Dim intIndexCount As Integer = 0
             Dim intIndexAllCount As Integer = 0
-            ' Nothing is moved and 0 is returned unless the start index is before the last item of
+            ' Nothing is moved and 0 is returned unless the start index is a valid item index of
             ' destList.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 ' This collects, in order, the positions of destination items flagged Add or
                 ' Delete at or after intStartIndex. These are the slots that get overwritten.
                 For i = intStartIndex To .Count - 1
@@ -41,8 +41,8 @@ Public Class CTrack
                     End Select
                 Next
                 ' Source items flagged Nothing, Change or Role are written into the collected
-                ' slots in sequence. Other source flags are skipped and use no slot. There must be
-                ' at least as many slots as such source items, or the index lookup throws.
+                ' slots in sequence. Other source flags are skipped and use no slot. Once every
+                ' slot is filled, the remaining source items are left out.
                 If intIndexCount > 0 Then
                     For Each sourceItem As DataObjectV422.Device.UserAuth.CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
@@ -51,6 +51,7 @@ Public Class CTrack
                                 DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' This overwrites the existing destination object in place,
                                 ' including its EditFlag, which is taken from the source.
+                                If intIndexAllCount >= intIndexCount Then Exit For
                                 ConvertItem(sourceItem, .Item(intMoveIndex(intIndexAllCount)))
                                 intIndexAllCount += 1
                         End Select
