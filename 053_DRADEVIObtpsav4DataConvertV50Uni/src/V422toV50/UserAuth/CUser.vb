@@ -55,7 +55,7 @@ Public Class CUser
 		With destList
 			' Free slots are collected from intStartIndex onward. Slots flagged Remove or Blank
 			' can be reused; every other slot is left untouched.
-			If intStartIndex < .Count - 1 Then
+			If intStartIndex <= .Count - 1 Then
 				For intLoop = intStartIndex To .Count - 1
 					Select Case .Item(intLoop).EditFlag
 						Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -87,6 +87,9 @@ Public Class CUser
 						' ConvertItem overwrites the chosen list item in place, so its return
 						' value is not needed here. The n-th eligible source item goes into the
 						' n-th collected free slot.
+						If index >= intConvCount Then
+							Exit For
+						End If
 						ConvertItem(sourceItem, .Item(intArrConvFromIndex(index)), oAppOption)
 						index += 1
 					Next
