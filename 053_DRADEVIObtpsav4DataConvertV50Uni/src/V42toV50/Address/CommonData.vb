@@ -54,7 +54,7 @@ Namespace V42toV50.Address
             Dim intConvertCount As Integer = 0
 
             '開始インデックス以降に変換するデータがあるか確認する
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 '開始インデックス以降に変換するデータがある
                 '開始インデックス以降の編集フラグが「Changed」の場合コピーの対象と判定し、コピー先のインデックスを保持しておく
                 '開始インデックス以降の編集フラグが「半角ディスプレイ以外は対応していないデータ」の場合コピー先のインデックスを保持しておく
@@ -90,9 +90,9 @@ Namespace V42toV50.Address
                                     ' collected slot, in collection order, without matching on
                                     ' AbbrNo. The slot already holds an object (its EditFlag was
                                     ' read during the scan), so ConvertItem overwrites it in
-                                    ' place. If more sources qualify than slots were collected,
-                                    ' intCopyIndex(index) is out of range and an
-                                    ' IndexOutOfRangeException is thrown.
+                                    ' place. Qualifying sources past the last collected slot are
+                                    ' left out.
+                                    If index >= intConvertCount Then Exit For
                                     ConvertItem(source, destList(intCopyIndex(index)))
                                     index = index + 1
                                 End If
