@@ -43,9 +43,9 @@ Public Class CTrack
     Dim intUpdateCount As Integer = 0
 
     With destList
-      ' Runs only when intStartIndex is below Count - 1. With a start at the last index or beyond,
+      ' Runs only when intStartIndex is at or below Count - 1. With a start beyond the last index,
       ' nothing is overwritten and 0 is returned.
-      If intStartIndex < .Count - 1 Then
+      If intStartIndex <= .Count - 1 Then
         For i = intStartIndex To .Count - 1
           Select Case .Item(i).EditFlag
             Case DstCommon.CEnumDefine.EEditFlag.Modified, _
@@ -67,6 +67,7 @@ Public Class CTrack
                     SrcCommon.CEnumDefine.EEditFlag.Deleted
                 ' Each changed source entry, taken in order, overwrites the next collected slot in
                 ' place. Source entries with any other flag are skipped and use no slot.
+                If intUpdateCount >= intCount Then Exit For
                 ConvertItem(_item, .Item(Codes(intUpdateCount)))
                 intUpdateCount += 1
             End Select
