@@ -63,9 +63,9 @@ Public Class CUser
         Dim intSrcCount As Integer = 0
 
         With destList
-            ' Selection runs only when intStartIndex is below the last index. With Count 5, start
-            ' values 0 to 3 are processed; start 4 or more moves nothing and returns 0.
-            If intStartIndex < (.Count - 1) Then
+            ' Selection runs only when intStartIndex is within the list. With Count 5, start
+            ' values 0 to 4 are processed; start 5 or more moves nothing and returns 0.
+            If intStartIndex < .Count Then
                 'データ変換対象の確認
                 For intCount = intStartIndex To destList.Count - 1
                     ' Only slots carrying one of these two edit flags become targets. The empty
@@ -88,9 +88,10 @@ Public Class CUser
                     Dim oList As DataObjectV42.Device.UserAuth.CUserInfo
                     ' Source entries pair with targets by order: the n-th entry flagged All,
                     ' Limited or OnlyPassword goes to the n-th selected slot. Entries with other
-                    ' flags use no slot. There must be no more eligible source entries than
-                    ' selected slots, because the index array has no spare elements.
+                    ' flags use no slot, and eligible entries past the last selected slot are
+                    ' left out.
                     For Each oList In sourceList
+                        If intSrcCount >= intAddCount Then Exit For
                         Select Case oList.EditFlag
                             Case CEnumDefine.EEditFlag.Registered
                                 ' The target object is filled in place, so the return value is not
