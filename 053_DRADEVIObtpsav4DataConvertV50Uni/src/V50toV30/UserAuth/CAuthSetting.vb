@@ -229,10 +229,9 @@ Namespace V50toV30.UserAuth
                             dest.PublicUserSetting.BwPrint.IsPrint = False
                         End If
 
-                        ' Colour send stays on unless scan and fax are both exactly "Off". This
-                        ' differs from CTrack.ConvertTrackSetting, where only "All" on fax or
-                        ' print-send turns it on.
-                        If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
+                        ' Colour send stays on unless scan and fax are each "Off" or "BlackOnly", as
+                        ' V30toV50 gives both "BlackOnly" for a public user without colour send.
+                        If (.EnableScan2 = "Off" OrElse .EnableScan2 = "BlackOnly") AndAlso (.EnableFaxSend2 = "Off" OrElse .EnableFaxSend2 = "BlackOnly") Then
                             dest.PublicUserSetting.ColorSend.IsSend = False
                         Else
                             dest.PublicUserSetting.ColorSend.IsSend = True
