@@ -35,9 +35,8 @@ Public Class CTrack
         intPos = 0
         intCount = 0
         With destList
-            ' Nothing is moved unless intStartIndex is below the last index of destList; otherwise
-            ' the result is 0.
-            If intStartIndex < (.Count - 1) Then
+            ' Nothing is moved unless intStartIndex is within destList; otherwise the result is 0.
+            If intStartIndex <= (.Count - 1) Then
                 ' Collects, in order, the indices of destination entries flagged Update or Insert.
                 ' These are the slots that get overwritten.
                 For intFor = intStartIndex To (.Count - 1)
@@ -59,6 +58,7 @@ Public Class CTrack
                                  EnumV50.CEnumDefine.EEditFlag.Deleted
                                 ' Converts in place into the existing destination object, so that
                                 ' entry keeps its position in destList.
+                                If intPos >= intCount Then Exit For
                                 CTrack.ConvertItem(objSource, .Item(intDestIndexs(intPos)))
                                 intPos = intPos + 1
                         End Select
