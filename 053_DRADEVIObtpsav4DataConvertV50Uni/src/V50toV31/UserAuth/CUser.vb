@@ -76,14 +76,15 @@ Namespace V50toV31.UserAuth
                     ' データ変換先における更新処理対象のデータからデータ変換元のデータを更新
                     If (intIndexCount > 0) Then
                         ' Source items are matched to the collected slots in order. Each
-                        ' NO_OPERATION, ADD or REPLACE item uses the next slot, and items with any
-                        ' other flag are skipped without using one.
+                        ' NO_OPERATION, ADD or REPLACE item uses the next slot while slots remain,
+                        ' and items with any other flag are skipped without using one.
                         For Each item As V50UserAuth.CUserInfo In sourceList
                             Select Case item.EditFlag
                                 Case V50Common.CEnumDefine.EEditFlag.Registered, _
                                      V50Common.CEnumDefine.EEditFlag.Appended, _
                                      V50Common.CEnumDefine.EEditFlag.Modified
 
+                                    If (intConvertedCount >= intIndexCount) Then Exit For
                                     ConvertItem(item, .Item(arrayDestListIndex(intConvertedCount)), oAppOption)
                                     intConvertedCount += 1
 
