@@ -48,7 +48,7 @@ Namespace V50toV32.Address
             Dim arrRevIdx() As Integer
             With destList
                 '■変更されたParamの位置情報を取得
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intCounter = intStartIndex To .Count - 1
                         Select Case CType(.Item(intCounter), DRADEVIO.bt.psa.v3.DataObjectV32.Device.Address.CAbbr).EditFlag
                             Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -76,12 +76,10 @@ Namespace V50toV32.Address
                                     , DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended _
                                     , DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '送信形態を確認し、変換対象外の場合は変換を行わない
-                                    If (IsEnableSendMode(source)) Then
+                                    If (IsEnableSendMode(source)) AndAlso intArr < intCountRev Then
                                         ' The slot is not Nothing, so ConvertItem fills that
-                                        ' existing entry instead of creating one. There must be no
-                                        ' more qualifying sources than flagged slots, or arrRevIdx
-                                        ' is indexed past its end and IndexOutOfRangeException is
-                                        ' thrown.
+                                        ' existing entry instead of creating one. Qualifying
+                                        ' sources beyond the flagged slots are not converted.
                                         ConvertItem(source, .Item(arrRevIdx(intArr)))
                                         intArr = intArr + 1
                                     End If
