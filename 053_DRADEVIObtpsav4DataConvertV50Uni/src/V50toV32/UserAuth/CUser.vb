@@ -57,9 +57,9 @@ Namespace V50toV32.UserAuth
             Dim source As DataObjectV50.Device.UserAuth.CUserInfo
 
             With destList
-                ' Nothing is written and 0 is returned when intStartIndex is the last index of
-                ' destList or beyond it, so at least two entries from intStartIndex on are needed.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is beyond the last index
+                ' of destList, so at least one entry from intStartIndex on is needed.
+                If intStartIndex < .Count Then
                     ' Only entries whose EditFlag is A or D count as free slots, and their indices
                     ' are collected in ascending order. For example, with start 1 and entries 2
                     ' and 4 flagged A or D, intMagArray becomes {2, 4}.
@@ -80,9 +80,8 @@ Namespace V50toV32.UserAuth
                     If intCount > 0 Then
 
                         ' Source entries flagged A, C or D each take the next free slot in order,
-                        ' and entries with any other flag are skipped without using a slot. The
-                        ' number of such entries must not be more than intCount, because
-                        ' intMagArray is indexed by intWork without a bounds check.
+                        ' and entries with any other flag are skipped without using a slot. Such
+                        ' entries past the last free slot are left out.
                         For Each source In sourceList
                             Select Case source.EditFlag
                                 Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -92,6 +91,7 @@ Namespace V50toV32.UserAuth
 
                                     ' The free entry is converted in place, so the return value is
                                     ' not needed here.
+                                    If intWork >= intCount Then Exit For
                                     ConvertItem(source, .Item(intMagArray(intWork)), oAppOption)
                                     intWork += 1
                             End Select
