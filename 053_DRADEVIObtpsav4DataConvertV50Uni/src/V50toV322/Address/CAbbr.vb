@@ -53,9 +53,9 @@ Namespace V50toV322.Address
             'Collectionの差分を取る
             '---------------------------------------------------------------------------
             With destList
-                ' The scan runs only when intStartIndex is below .Count - 1. If the start index is
-                ' at the last position or past the end, nothing is converted and 0 is returned.
-                If (intStartIndex < .Count - 1) Then
+                ' The scan runs only when intStartIndex is below .Count. If the start index is
+                ' past the end, nothing is converted and 0 is returned.
+                If (intStartIndex < .Count) Then
                     ' Collect, in order, the indices of destination entries marked Add or Update.
                     ' Example: intStartIndex 2 and flags Add, None, Update, Add at positions 2 to
                     ' 5 give intIndexArray {2, 4, 5} and intSetCount 3.
@@ -88,7 +88,7 @@ Namespace V50toV322.Address
                                 ' use up a slot.
                                 Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     'IFAXの着信機能は対象外
-                                    If IsEnableSendMode(SourceAbbr) Then
+                                    If IsEnableSendMode(SourceAbbr) AndAlso intTransferCount < intSetCount Then
                                         'V50→V322
                                         ConvertItem(SourceAbbr, .Item(intIndexArray(intTransferCount)))
                                         ' The count rises only for entries actually written. The
