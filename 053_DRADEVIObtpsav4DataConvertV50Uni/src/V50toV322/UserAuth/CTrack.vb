@@ -35,7 +35,7 @@ Namespace V50toV322.UserAuth
             Dim intDestIndex() As Integer = Nothing
             Dim CntlDx As Integer = 0
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     'コピー先の作成
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
@@ -63,6 +63,7 @@ Namespace V50toV322.UserAuth
                                 Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If CntlDx >= intTotalCnt Then Exit For
                                     ConvertItem(item, .Item(intDestIndex(CntlDx)))
                                     CntlDx = CntlDx + 1
                                 Case Else
