@@ -64,9 +64,9 @@ Namespace V50toV322.UserAuth
 
             With destList
 
-                ' Runs only when intStartIndex is below the last index. For example, with Count =
-                ' 5 and intStartIndex = 4, nothing is updated and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Runs only when intStartIndex is at or below the last index. For example, with
+                ' Count = 5 and intStartIndex = 5, nothing is updated and 0 is returned.
+                If intStartIndex <= .Count - 1 Then
 
                     'Lưu lại cấc index của cá dòng có thay đổi
                     For i = intStartIndex To .Count - 1
@@ -90,10 +90,11 @@ Namespace V50toV322.UserAuth
                                      dsUserV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      dsUserV50.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' Pairing is by position: the nth flagged source item is
-                                    ' written into the nth flagged destination slot. The source
-                                    ' must not hold more flagged items than slots collected in
-                                    ' iArray. The existing destination object is filled in place,
-                                    ' so the return value is not needed.
+                                    ' written into the nth flagged destination slot; flagged
+                                    ' items past the last slot collected in iArray are left out.
+                                    ' The existing destination object is filled in place, so the
+                                    ' return value is not needed.
+                                    If iCount >= iChangedRecordCount Then Exit For
                                     ConvertItem(oTmp, .Item(iArray(iCount)), oAppOption)
                                     iCount += 1
                             End Select
