@@ -36,7 +36,7 @@ Namespace V50toV34.Address
       Dim j As Integer = 0
       With destList
         ' 後方（更新データ）のIndexを取得
-        If intStartIndex < .Count - 1 Then
+        If intStartIndex < .Count Then
           ' Only positions are collected here. For example, flags Add, other, Change at items 5, 6
           ' and 7 give intTargetIdx = {5, 7}.
           For i = intStartIndex To .Count - 1
@@ -62,8 +62,8 @@ Namespace V50toV34.Address
                   ' This is the same send-mode filter as CreateCollection, so a skipped source
                   ' does not use up a slot.
                   If IsEnableSendMode(source) = True Then
-                    ' There must be no more qualifying sources than collected slots. One more
-                    ' would index past intTargetIdx and throw.
+                    ' Qualifying sources past the last collected slot are left out.
+                    If j >= intTargetCnt Then Exit For
                     ConvertItem(source, .Item(intTargetIdx(j)))
                     j += 1
                   End If
