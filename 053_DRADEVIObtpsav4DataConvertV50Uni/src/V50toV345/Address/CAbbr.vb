@@ -38,7 +38,7 @@ Namespace V50toV345.Address
 
             Dim intListIndex As Integer = 0
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intIndex As Integer = intStartIndex To .Count - 1
                         ' Only slots flagged as new or replaced are reused, and every other slot
                         ' is left untouched.
@@ -71,7 +71,7 @@ Namespace V50toV345.Address
                                     'パネルからの更新(V50 EDIT_FROMPANEL)
                                     'デスクトップからの更新(V50 EDIT_FROMDESKTOP)
                                     '新規データ(V50 EDIT_NEW)
-                                    If IsEnableSendMode(abbrV50) Then
+                                    If intListIndex < intCount AndAlso IsEnableSendMode(abbrV50) Then
                                         'V345データへの加工
                                         ConvertItem(abbrV50, .Item(intArray(intListIndex)))
 
