@@ -33,9 +33,9 @@ Public Class CTrack
         Dim intMovedCount As Integer = 0
 
         With destList
-            ' Runs only when intStartIndex is below the last index of destList; otherwise nothing
+            ' Runs only when intStartIndex is at or below the last index of destList; otherwise nothing
             ' is filled and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 ' Collect, in list order, the indexes of destination records flagged Add or
                 ' AddEdit; these are the only slots that get filled.
                 For i = intStartIndex To .Count - 1
@@ -53,6 +53,9 @@ Public Class CTrack
                     For Each trackInfo As DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.CTrackInfo In sourceList
                         Select Case trackInfo.EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                If intMovedCount >= intCount Then
+                                    Exit For
+                                End If
                                 ' Overwrites the existing destination record in place, so its
                                 ' position in destList stays the same.
                                 CTrack.ConvertItem(trackInfo, destList.Item(aryEdit(intMovedCount)))
