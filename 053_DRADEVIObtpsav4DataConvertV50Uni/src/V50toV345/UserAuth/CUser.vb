@@ -46,9 +46,9 @@ Namespace V50toV345.UserAuth
 
             'Add Start 2009/10/13
             With destList
-                ' With a start index at or past the last item, nothing is converted and 0 is
-                ' returned. For example, with 5 items and a start of 4, no item is converted.
-                If (intStartIndex < (.Count - 1)) Then
+                ' With a start index past the last item, nothing is converted and 0 is
+                ' returned. For example, with 5 items and a start of 5, no item is converted.
+                If (intStartIndex <= (.Count - 1)) Then
                     'Modify Start 2010/01/20
                     'Error Process(Add)　not Use the Processing　in the Mobile Group Setting 
                     For i = intStartIndex To .Count - 1
@@ -69,6 +69,7 @@ Namespace V50toV345.UserAuth
                     If intCount > 0 Then
                         'Add End 2009/10/13
                         For Each tmpItem As DataObjectV50.Device.UserAuth.CUserInfo In sourceList
+                            If intPosCount >= intCount Then Exit For
                             With tmpItem
                                 Select Case .EditFlag
                                     Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Appended
