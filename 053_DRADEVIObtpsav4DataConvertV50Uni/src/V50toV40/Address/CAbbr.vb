@@ -50,9 +50,9 @@ Namespace V50toV40.Address
             Dim i As Integer = 0
 
             ' Only rows from intStartIndex onward are refilled, and nothing is done unless
-            ' intStartIndex is below the last index. The return value is the number of source rows
+            ' intStartIndex is at most the last index. The return value is the number of source rows
             ' written, and 0 when nothing was written.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
                         Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted, _
@@ -81,12 +81,12 @@ Namespace V50toV40.Address
                         Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
                              DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, _
                              DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
-                            If IsEnableSendMode(tempAddress) Then
+                            If IsEnableSendMode(tempAddress) AndAlso index < intCalIndex Then
                                 ' The existing row object in destList is overwritten in place,
                                 ' slot by slot. With deleted rows at 2 and 5, the first eligible
                                 ' source row fills row 2 and the second fills row 5. Each eligible
-                                ' source row uses up one slot, so there must be no more eligible
-                                ' rows than slots found.
+                                ' source row uses up one slot, and eligible rows beyond the slots
+                                ' found are not written.
                                 ConvertItem(tempAddress, destList.Item(intMustBeCopyIndex(index)))
                                 index += 1
                             End If
