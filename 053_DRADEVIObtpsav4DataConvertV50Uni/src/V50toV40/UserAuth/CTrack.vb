@@ -60,6 +60,7 @@ Namespace V50toV40.UserAuth
 						' Matching source items fill the collected slots in order: the n-th
 						' matching source item overwrites the destination item at editList(n).
 						For Each sourceElement As DataObjectV50.Device.UserAuth.CTrackInfo In sourceList
+							If index <= moveCount Then Exit For
 							Select Case sourceElement.EditFlag
 								' Source items with any other flag are skipped and use up no slot,
 								' so they never reach the destination.
