@@ -28,9 +28,9 @@ Public Class CUser
         Dim arrIndexList() As Integer = Nothing
 
         With destList
-            ' Nothing is converted unless intStartIndex is below Count - 1, so a start index at
-            ' the last entry or beyond returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is converted unless intStartIndex is below Count, so a start index beyond
+            ' the last entry returns 0.
+            If intStartIndex < .Count Then
 
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
@@ -59,8 +59,9 @@ Public Class CUser
                                  DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' Items are paired by position: the nth source item flagged None,
                                 ' New_object or Delete is written into the nth Insert or Update
-                                ' slot of destList. The number of such source items must not
-                                ' exceed intTargetIndex.
+                                ' slot of destList. Such source items past the last slot are
+                                ' left out.
+                                If q >= intTargetIndex Then Exit For
                                 ConvertItem(oSourceItem, .Item(arrIndexList(q)), oAppOption)
                                 q += 1
                         End Select
