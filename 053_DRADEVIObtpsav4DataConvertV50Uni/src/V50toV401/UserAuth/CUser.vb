@@ -46,9 +46,9 @@ Namespace V50toV401.UserAuth
             dataCount = 0
 
             Dim counter As Integer = 0
-            ' Slots are only searched when intStartIndex is before the last destination index.
-            ' Otherwise nothing is written and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            ' Slots are only searched when intStartIndex is at or before the last destination
+            ' index. Otherwise nothing is written and 0 is returned.
+            If intStartIndex <= destList.Count - 1 Then
                 With destList
                     ' This collects, in ascending order, the indexes of Deleted or Invalid entries
                     ' from intStartIndex onward. These are the only slots that may be written
@@ -67,12 +67,13 @@ Namespace V50toV401.UserAuth
                     Next
                     If dataCount > 0 Then
                         ' Only source items flagged Add, None or Update take a slot, in source
-                        ' order. Each one is written into the next free slot.
+                        ' order. Each one is written into the next free slot until none are left.
                         For Each orgItem As BizDeviceV50.UserAuth.CUserInfo In sourceList
                             Select Case orgItem.EditFlag
                                 Case BizDeviceV50.Common.CEnumDefine.EEditFlag.Appended, _
                                     BizDeviceV50.Common.CEnumDefine.EEditFlag.Registered, _
                                 BizDeviceV50.Common.CEnumDefine.EEditFlag.Modified
+                                    If counter >= dataCount Then Exit For
                                     ConvertItem(orgItem, destList.Item(delIndex(counter)), oAppOption)
                                     counter += 1
                             End Select
