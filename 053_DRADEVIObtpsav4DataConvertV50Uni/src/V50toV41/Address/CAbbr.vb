@@ -33,9 +33,9 @@ Namespace V50toV41.Address
 			Dim aryIndex() As Integer = Nothing
 			Dim intCount As Integer = 0
 			Dim intCopyed As Integer = 0
-			' Copying happens only when intStartIndex is below the last index of destList.
+			' Copying happens only when intStartIndex is at or below the last index of destList.
 			' Otherwise, including for an empty destList, nothing is written and 0 is returned.
-			If intStartIndex < destList.Count - 1 Then
+			If intStartIndex <= destList.Count - 1 Then
 				' Collects, in ascending order, the indexes of slots at or after intStartIndex
 				' that are flagged Modify or Delete; only these slots may be overwritten. For
 				' example, with intStartIndex 0 and slots 1 and 4 flagged, aryIndex becomes {1,
@@ -69,6 +69,7 @@ Namespace V50toV41.Address
 									 ' does not assign keep their old values.
 									 ConvertItem(sourceObject, destList(aryIndex(intCopyed)))
 									 intCopyed += 1
+									 If intCopyed >= intCount Then Exit For
 								 End If
 						 End Select
 					 Next
