@@ -44,9 +44,9 @@ Namespace V50toV41.UserAuth
             Dim i As Integer, intSourceIndex() As Integer = Nothing, intSourceIndexMax As Integer = 0, intResultCount As Integer = 0
             Dim intSubIndex As Integer = 0
             With destList
-                ' Nothing is scanned unless at least two entries remain from intStartIndex, so a
-                ' start at the last index also returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is scanned unless at least one entry remains from intStartIndex, so a
+                ' start past the last index returns 0.
+                If intStartIndex <= .Count - 1 Then
                     '追加項目のIndexを取得
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
@@ -75,6 +75,7 @@ Namespace V50toV41.UserAuth
                                     ' ConvertItem writes into the existing destination object, so
                                     ' the collection keeps its elements and only their contents
                                     ' change.
+                                    If intSubIndex >= intSourceIndexMax Then Exit For
                                     ConvertItem(sourceItem, .Item(intSourceIndex(intSubIndex)))
                                     intSubIndex += 1
                                 Case Else
