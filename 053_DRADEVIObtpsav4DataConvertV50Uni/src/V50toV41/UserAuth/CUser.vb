@@ -42,7 +42,7 @@ Namespace V50toV41.UserAuth
 			Dim changedCount As Integer = 0
 			' Collects, from intStartIndex on, the positions of destination entries flagged
 			' NewVersionEdited or BothEdited.
-			If (intStartIndex < destList.Count - 1) Then
+			If (intStartIndex < destList.Count) Then
 				For i = intStartIndex To destList.Count - 1
 					Select Case destList(i).EditFlag
 						Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -57,11 +57,12 @@ Namespace V50toV41.UserAuth
 				Next
 				If (intCount > 0) Then
 					' The nth source entry flagged NoEdited, NewEdited or OldEdited is written
-					' into the nth collected position. Such source entries must not outnumber the
-					' collected positions, or intIndex(changedCount) is out of range.
+					' into the nth collected position. Such source entries past the last collected
+					' position are left out.
 					For Each sourceData As DataObjectV50.Device.UserAuth.CUserInfo In sourceList
 						Select Case sourceData.EditFlag
 							Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+								If changedCount >= intCount Then Exit For
 								ConvertItem(sourceData, destList(intIndex(changedCount)), oAppOption)
 								changedCount += 1
 						End Select
