@@ -50,7 +50,7 @@ Public Class CAbbr
 
         With destList
             '前回情報送出後の変更情報数、インデックス番号を抽出する。
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
@@ -69,9 +69,8 @@ Public Class CAbbr
 
             '変更要求があった場合は、それに従ってデータを処理する。
             If intEditCount > 0 Then
-                ' The Nth qualifying source goes into the Nth collected slot. There must be no
-                ' more qualifying sources than collected slots, or intEditIndex is read past its
-                ' end and an IndexOutOfRangeException is raised.
+                ' The Nth qualifying source goes into the Nth collected slot. Qualifying sources
+                ' beyond the collected slots are not converted.
                 For Each source As DRADEVIO.bt.psa.v4.DataObjectV50.Device.Address.CAbbr In sourceList
                     Select Case source.EditFlag
                         'Add、Modify、Despatchについては変更処理を行う
@@ -79,7 +78,7 @@ Public Class CAbbr
                               DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, _
                               DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                            If IsEnableSendMode(source) Then
+                            If IsEnableSendMode(source) AndAlso intEditPosition < intEditCount Then
                                 ' The slot passed here is an existing entry, so ConvertItem writes
                                 ' into it rather than creating a new one, and its EditFlag is
                                 ' replaced by the source's mapped flag.
