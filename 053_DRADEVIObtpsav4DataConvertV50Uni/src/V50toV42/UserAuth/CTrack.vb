@@ -43,8 +43,8 @@ Public Class CTrack
         Dim sourcecount As Integer = 0
         '格納ポイント、もしくは、Insert, Update, 0が無ければ終わり
         With destList
-            ' When intStartIndex is not below Count - 1, nothing is converted and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            ' When intStartIndex is past the last dest position, nothing is converted and 0 is returned.
+            If intStartIndex <= .Count - 1 Then
                 'Insert, Update のデータをカウントする
                 For i = intStartIndex To .Count - 1
                     ' Only the dest entries at or after intStartIndex that are marked Inserted or
@@ -60,8 +60,8 @@ Public Class CTrack
                 'Insert, Updateのデータが有れば変換
                 If (arrIndex > 0) Then
                     ' Each source entry marked Unchanged, Inserted or Updated is written, in
-                    ' order, into the next collected slot. The number of such source entries must
-                    ' not exceed the number of slots, or iaryIndex is read past its end.
+                    ' order, into the next collected slot. Once every slot is filled, the rest are
+                    ' not written.
                     For Each source As DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.CTrackInfo In sourceList
                         Select Case CType(source, DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.CTrackInfo).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
@@ -69,6 +69,7 @@ Public Class CTrack
                                  DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The existing dest object is filled in place, so the entry keeps
                                 ' its position in destList.
+                                If sourcecount >= arrIndex Then Exit For
                                 ConvertItem(source, .Item(iaryIndex(sourcecount)))
                                 sourcecount = sourcecount + 1
                         End Select
