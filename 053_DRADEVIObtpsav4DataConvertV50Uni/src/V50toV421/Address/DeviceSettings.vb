@@ -34,7 +34,7 @@ Namespace V50toV421.Address
 			Dim editFlagCount As Integer = 0
 			Dim destIndex As Integer = 0
 			' When this test fails, nothing is written and 0 is returned.
-			If intStartIndex < destList.Count - 1 Then
+			If intStartIndex <= destList.Count - 1 Then
 				For editIndex = intStartIndex To destList.Count - 1
 					'非公開データ以外ならリストにいれる
 					With destList.Item(editIndex)
@@ -58,7 +58,7 @@ Namespace V50toV421.Address
 							Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
 								' Entries whose send mode is filtered out use no slot, so the next
 								' qualifying entry takes that slot.
-								If (IsEnableSendMode(sourceData) = True) Then
+								If (IsEnableSendMode(sourceData) = True) AndAlso destIndex < editFlagCount Then
 									CAbbr.ConvertItem(sourceData, destList.Item(editFlagList(destIndex)))
 									destIndex = destIndex + 1
 								End If
