@@ -199,11 +199,11 @@ Namespace V50toV421.UserAuth
                             Else
                                 dest.PublicUserSetting.FunctionLimit.IsEnableFaxSend = True
                             End If
-                            ' ColorPrint.IsPrint ends up True in every branch. BwPrint.IsPrint is
-                            ' True when any of the three print-type settings is "All" or
-                            ' "BlackOnly", and False otherwise. Example: Print2 = "Off",
-                            ' PrintSend2 = "Off", Copy2 = "BlackOnly" gives both True. All three
-                            ' "Off" gives ColorPrint True and BwPrint False.
+                            ' ColorPrint.IsPrint is True only when any of the three print-type
+                            ' settings is "All", BwPrint.IsPrint when any is "All" or "BlackOnly".
+                            ' Example: Print2 = "Off", PrintSend2 = "Off", Copy2 = "BlackOnly"
+                            ' gives ColorPrint False and BwPrint True. All three "Off" gives
+                            ' False for both.
                             If .EnablePrint2 = "All" OrElse _
                                .EnablePrintSend2 = "All" OrElse _
                                .EnableCopy2 = "All" Then
@@ -212,10 +212,10 @@ Namespace V50toV421.UserAuth
                             ElseIf .EnablePrint2 = "BlackOnly" OrElse _
                                .EnablePrintSend2 = "BlackOnly" OrElse _
                                .EnableCopy2 = "BlackOnly" Then
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
                             Else
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = False
                             End If
                             'Check the ColourSend Pemission.
