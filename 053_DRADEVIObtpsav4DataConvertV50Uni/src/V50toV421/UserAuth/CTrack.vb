@@ -58,7 +58,7 @@ Public Class CTrack
         With destList
 
             ' EDIT & APPEND & EXPAND
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
                 ' Collects, in ascending order, the positions of destination items flagged EDIT or
                 ' APPEND, so that intIndex always holds exactly intItemCount entries.
                 For Ind = intStartIndex To (.Count - 1)
@@ -77,8 +77,8 @@ Public Class CTrack
                             Case v50d.Common.CEnumDefine.EEditFlag.Modified, v50d.Common.CEnumDefine.EEditFlag.Appended, v50d.Common.CEnumDefine.EEditFlag.Registered
                                 ' The nth source item flagged EDIT, APPEND or No is written into
                                 ' the nth collected destination slot. If more source items match
-                                ' than slots were collected, intIndex is indexed past its end and
-                                ' an IndexOutOfRangeException is thrown.
+                                ' than slots were collected, those left over are not written.
+                                If intEditIndex >= intItemCount Then Exit For
                                 Call CTrack.ConvertItem(sourItem, .Item(intIndex(intEditIndex)))
                                 intEditIndex += 1
                         End Select
