@@ -46,9 +46,9 @@ Namespace V50toV421.UserAuth
 
             '変換元(EDITFLAG=NONE or ADD)のインデックス取得処理
             With destList
-                ' Nothing is converted unless intStartIndex is below the last index of destList.
+                ' Nothing is converted if intStartIndex is beyond the last index of destList.
                 ' In that case 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' This collects the dest positions still marked None or Add, and only these
                     ' are overwritten. Example: flags Delete, None, Add, Update from index 0 give
                     ' arrayIndex = {1, 2}.
@@ -74,15 +74,17 @@ Namespace V50toV421.UserAuth
                     If intCount > 0 Then
                         ' Qualifying source items fill the collected positions in order. With the
                         ' example above and sources flagged None, Delete, Update, the first goes
-                        ' to dest(1), the third to dest(2), and 2 is returned. If more source
-                        ' items qualify than positions were collected, arrayIndex(intIndex) throws
-                        ' IndexOutOfRangeException.
+                        ' to dest(1), the third to dest(2), and 2 is returned. Once every collected
+                        ' position is filled, the remaining source items are not copied.
                         For Each sourceItem As DataObjectV50.Device.UserAuth.CUserInfo In sourceList
                             'ソースデータが下記以外のデータの場合は処理をスキップ
                             Select Case sourceItem.EditFlag
                                 Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If intIndex >= intCount Then
+                                        Exit For
+                                    End If
                                     ' ConvertItem writes into the existing dest item, so its
                                     ' EditFlag is replaced by the mapped source flag.
                                     ConvertItem(sourceItem, .Item(arrayIndex(intIndex)), oAppOption)
