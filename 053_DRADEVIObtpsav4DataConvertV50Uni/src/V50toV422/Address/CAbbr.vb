@@ -50,9 +50,9 @@ Namespace V50toV422.Address
 
             Dim movedNo As Integer = 0
             With destList
-                ' Nothing is changed and 0 is returned unless intStartIndex is below Count - 1.
-                ' For example, with 5 entries the start index must be 3 or less.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is changed and 0 is returned unless intStartIndex is below Count.
+                ' For example, with 5 entries the start index must be 4 or less.
+                If intStartIndex < .Count Then
                     For intLoop = intStartIndex To .Count - 1
                         ' Modify(2) , Delete(4)‰ª•Â§ñ„ÅØ„Éû„Éº„Ç∏ÂØæË±°Â§ñ
                         If .Item(intLoop).EditFlag <> DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified _
@@ -74,7 +74,7 @@ Namespace V50toV422.Address
                                 Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Skipped entries do not use up a target slot, so movedNo only
                                     ' advances on an actual overwrite.
-                                    If IsEnableSendMode(TempList) = True Then
+                                    If IsEnableSendMode(TempList) = True AndAlso movedNo < intCount Then
                                         ' An existing entry is passed, so ConvertItem writes into
                                         ' it instead of allocating a new one. Fields it does not
                                         ' set keep their previous values.
