@@ -230,18 +230,19 @@ Namespace V50toV422.UserAuth
 
                             'カラー印刷 black only単色 all カラー
                             If .EnablePrint2 = "All" OrElse .EnablePrintSend2 = "All" OrElse .EnableCopy2 = "All" Then
-                                ' In this block ColorPrint.IsPrint always ends True.
+                                ' ColorPrint.IsPrint is True only when one of Print, PrintSend and
+                                ' Copy is "All".
                                 ' BwPrint.IsPrint is False only when none of Print, PrintSend and
                                 ' Copy is "All" or "BlackOnly". For example "Off", "Off",
-                                ' "BlackOnly" gives True for both, and "Off", "Off", "Off" gives
-                                ' BwPrint False.
+                                ' "BlackOnly" gives BwPrint True and ColorPrint False, and "Off",
+                                ' "Off", "Off" gives False for both.
                                 dest.PublicUserSetting.ColorPrint.IsPrint = True
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
                             ElseIf .EnablePrint2 = "BlackOnly" OrElse .EnablePrintSend2 = "BlackOnly" OrElse .EnableCopy2 = "BlackOnly" Then
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
                             Else
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = False
                             End If
 
