@@ -39,9 +39,9 @@ Namespace V50toV422.UserAuth
 
             ' 変換元の追加レコードの位置を取得します。
             With destList
-                ' When intStartIndex is at or past the last index, no slots are collected and the
+                ' When intStartIndex is past the last index, no slots are collected and the
                 ' method returns 0 without writing anything.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     For i = intStartIndex To (.Count - 1)
                         ' どのレコードを処理すればいいのか見極める
                         Select Case .Item(i).EditFlag
@@ -68,6 +68,7 @@ Namespace V50toV422.UserAuth
                         Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The existing destination object is overwritten in place, including
                             ' its EditFlag.
+                            If index >= addCount Then Exit For
                             ConvertItem(task, destList(intIndex(index)))
                             index += 1
                     End Select
