@@ -42,9 +42,9 @@ Namespace V50toV422.UserAuth
 
             Dim cntTarget As Integer = 0
             With destList
-                ' Slots are filled only when intStartIndex lies before the last index of destList.
+                ' Slots are filled only when intStartIndex lies at or before the last index of destList.
                 ' Otherwise nothing is converted and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For idxDest = intStartIndex To .Count - 1
                         ' A destination entry counts as a free slot only if its EditFlag is
                         ' UNKNOWN or DELETE. Entries with any other flag are kept untouched.
@@ -70,6 +70,9 @@ Namespace V50toV422.UserAuth
                             Select Case item.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered, _
                                      DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                                    If cntTarget >= cntAdd Then
+                                        Exit For
+                                    End If
                                     ' The existing destination object is overwritten in place, so
                                     ' the returned reference is not needed here.
                                     ConvertItem(item, destList(arySkippedIndex(cntTarget)), oAppOption)
