@@ -41,9 +41,9 @@ Namespace V50toV511s.Address
             Dim intCnt As Integer = 0
             Dim intTargetNum As Integer = 0
 
-            ' Scanning runs only while intStartIndex is below the last index. With 5 entries, a
-            ' start of 0 to 3 scans; a start of 4 or more returns 0 and leaves destList untouched.
-            If intStartIndex < (destList.Count - 1) Then
+            ' Scanning runs only while intStartIndex is at or below the last index. With 5 entries, a
+            ' start of 0 to 4 scans; a start of 5 or more returns 0 and leaves destList untouched.
+            If intStartIndex <= (destList.Count - 1) Then
                 For intLoop = intStartIndex To (destList.Count - 1)
 
                     ' Records the indexes of UPD (2) and DEL (4) entries as the slots to reuse.
@@ -73,6 +73,9 @@ Namespace V50toV511s.Address
                                     ' replacing the UPD or DEL it had.
                                     ConvertItem(item, destList(intIndexArray(intTargetNum)))
                                     intTargetNum += 1
+                                    If intTargetNum >= intCnt Then
+                                        Exit For
+                                    End If
                                 End If
                             Case Else
                         End Select
