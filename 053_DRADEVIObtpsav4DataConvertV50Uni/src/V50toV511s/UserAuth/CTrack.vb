@@ -52,7 +52,7 @@ Namespace V50toV511s.UserAuth
             With destList
                 '移行可能な一覧を取得
                 'Nothing/追加のみ
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         ' Only destination entries flagged NothingStatus or Add count as reusable
                         ' slots. Entries with any other flag are never overwritten.
@@ -66,14 +66,15 @@ Namespace V50toV511s.UserAuth
                     If intCnt > 0 Then
                         ' Source entries flagged NothingStatus, Add or Update each take the next
                         ' free slot in order. Entries with any other flag are skipped and use no
-                        ' slot. If more source entries qualify than there are slots, intList is
-                        ' indexed past its end and an IndexOutOfRangeException is thrown.
+                        ' slot. If more source entries qualify than there are slots, the entries
+                        ' left over once every slot is filled are not migrated.
                         For Each data As DataObjectV50.Device.UserAuth.CTrackInfo In sourceList
                             Select Case data.EditFlag
                                 'Nothingと追加は移行対象
                                 Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If intResult >= intCnt Then Exit For
                                     '移行データコレクションから移行先データコレクションにコピーを移行前のIDに書き込みます
                                     Call ConvertItem(data, .Item(intList(intResult)))
                                     ' Counts the entries written. This is the return value, and it
