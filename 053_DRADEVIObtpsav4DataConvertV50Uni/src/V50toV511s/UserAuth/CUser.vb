@@ -34,9 +34,9 @@ Namespace V50toV511s.UserAuth
             Dim sourceIndex As Integer = 0
             Dim sourceItem As DataObjectV50.Device.UserAuth.CUserInfo
             With destList
-                ' Slots are collected only when intStartIndex is below the last index (Count - 1);
-                ' a start at or past the last index writes nothing and returns 0.
-                If intStartIndex < (.Count - 1) Then
+                ' Slots are collected only when intStartIndex is at or below the last index (Count - 1);
+                ' a start past the last index writes nothing and returns 0.
+                If intStartIndex <= (.Count - 1) Then
                     '目標集合からEditFlag=2,4の索引一覧を一旦作る
                     Dim editFlagIndex() As Integer = Nothing
                     ' Only destination rows marked Delete or Edit become slots, and they are kept
@@ -59,9 +59,10 @@ Namespace V50toV511s.UserAuth
                             Select Case sourceItem.EditFlag
                                 Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Each qualifying source item consumes the next collected slot
-                                    ' in order, so callers must supply no more such items than
-                                    ' there are slots. Example: slots at 3 and 7 with two
-                                    ' qualifying sources give writes to 3 then 7.
+                                    ' in order; items past the last slot are left out. Example:
+                                    ' slots at 3 and 7 with two qualifying sources give writes to
+                                    ' 3 then 7.
+                                    If sourceIndex >= editCount Then Exit For
                                     ConvertItem(sourceItem, .Item(editFlagIndex(sourceIndex)), oAppOption)
                                     sourceIndex += 1
                             End Select
