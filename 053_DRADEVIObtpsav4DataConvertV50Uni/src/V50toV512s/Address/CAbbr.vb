@@ -50,7 +50,7 @@ Public Class CAbbr
         Dim intCount As Integer
 
         '初回の変換
-        If intStartIndex < (destList.Count - 1) Then
+        If intStartIndex <= (destList.Count - 1) Then
             '登録・変更されているデータのリストを生成する
             For intIndex = intStartIndex To (destList.Count - 1)
                 If (destList(intIndex).EditFlag = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended) _
@@ -71,9 +71,9 @@ Public Class CAbbr
                     OrElse (sourceItem.EditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified) _
                     OrElse (sourceItem.EditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted) Then
                         ' A source item rejected here takes no slot, so the next accepted item
-                        ' gets the same slot index. If more source items qualify than slots were
-                        ' collected, intArray(i) raises IndexOutOfRangeException.
-                        If IsEnableSendMode(sourceItem) = True Then
+                        ' gets the same slot index. Source items qualifying beyond the collected
+                        ' slots are not written.
+                        If IsEnableSendMode(sourceItem) = True AndAlso i < intArrayCtr Then
                             ' The slot already holds an object, so ConvertItem overwrites its
                             ' fields rather than creating a new entry.
                             ConvertItem(sourceItem, destList(intArray(i)))
