@@ -43,9 +43,8 @@ Namespace V50toV512s.UserAuth
 
             With destList
 
-                ' Nothing is transferred unless intStartIndex is below the last index of destList,
-                ' so a start at the last entry returns 0.
-                If (intStartIndex < .Count - 1) Then
+                ' Nothing is transferred unless intStartIndex is within destList.
+                If (intStartIndex < .Count) Then
                     ' Collects, in order, the positions of ADD or MODIFY entries from
                     ' intStartIndex onward; only these positions receive converted data.
                     For intIndex = intStartIndex To .Count - 1
@@ -69,13 +68,15 @@ Namespace V50toV512s.UserAuth
                         For Each source As DataObjectV50.Device.UserAuth.CTrackInfo _
                                 In sourceList
                             ' Each NONE, ADD or MODIFY source fills the next collected position in
-                            ' order, so there must not be more such sources than collected
-                            ' positions, or the index into intConvertIndex runs past its end.
+                            ' order; once every collected position is filled, the transfer stops.
                             Select Case source.EditFlag()
                                 Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
 
+                                    If (intConvertCount >= intFindCount) Then
+                                        Exit For
+                                    End If
                                     Call ConvertItem(source, .Item(intConvertIndex(intConvertCount)))
                                     intConvertCount = intConvertCount + 1
 
