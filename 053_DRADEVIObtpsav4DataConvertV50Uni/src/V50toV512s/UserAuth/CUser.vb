@@ -112,7 +112,7 @@ Namespace V50toV512s.UserAuth
 
 			With destList
 				' Check start point is not over the last element.
-				If intStartIndex < (.Count - 1) Then
+				If intStartIndex <= (.Count - 1) Then
 
 					' Count modified elements from start point to last.
 					For idx = intStartIndex To (.Count - 1)
@@ -154,6 +154,9 @@ Namespace V50toV512s.UserAuth
 									' place, so its return value is not needed here. Its
 									' AuthUserSetting is still replaced by a new object rather
 									' than merged.
+									If intControlIndex >= intControlCount Then
+										Exit For
+									End If
 									ConvertItem(item, .Item(intArrayControl(intControlIndex)), oAppOption)
 									intControlIndex += 1
 
