@@ -36,8 +36,8 @@ Public Class CAbbr
         Dim j As Integer = 0
 
         With destList
-            ' Returns 0 without writing anything when intStartIndex is at or past Count - 1.
-            If intStartIndex >= .Count - 1 Then
+            ' Returns 0 without writing anything when intStartIndex is at or past Count.
+            If intStartIndex >= .Count Then
                 Return 0
             End If
 
@@ -61,16 +61,15 @@ Public Class CAbbr
                 Return 0
             End If
 
-            ' Each sendable source entry flagged Add, None or Update takes the next slot. There
-            ' must be at least as many slots as such entries. Entries with other flags are passed
-            ' over and use no slot.
+            ' Each sendable source entry flagged Add, None or Update takes the next slot, while
+            ' any slot is left. Entries with other flags are passed over and use no slot.
             For Each source As DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Address.CAbbr In sourceList
                 Select Case source.EditFlag
                     Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, _
                          DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, _
                          DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                        If IsEnableSendMode(source) Then
+                        If IsEnableSendMode(source) AndAlso j < count Then
                             ' The existing item's fields are overwritten in place. Its EditFlag is
                             ' replaced by the flag mapped from the source.
                             ConvertItem(source, .Item(indexArray(j)))
