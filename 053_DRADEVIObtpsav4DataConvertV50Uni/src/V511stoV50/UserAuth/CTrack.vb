@@ -59,9 +59,9 @@ Namespace V511stoV50.UserAuth
 
             With destList
 
-                ' When intStartIndex is the last index or beyond, nothing is overwritten and 0 is
+                ' When intStartIndex is beyond the last index, nothing is overwritten and 0 is
                 ' returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     ' Create "ListNo targeted for overwrite" list.
                     For i = intStartIndex To .Count - 1
                         ' Only destination slots flagged Editted or NewCreated can be overwritten.
@@ -89,6 +89,7 @@ Namespace V511stoV50.UserAuth
                                 Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                      DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                    If intCount >= intListCount Then Exit For
                                     'convert current item to dest
                                     ConvertItem(SrcTemplate, .Item(arrListNo(intCount)))
                                     ' Counts the converted items. This is the return value, not
