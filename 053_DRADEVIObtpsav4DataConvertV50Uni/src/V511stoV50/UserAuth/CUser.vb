@@ -54,7 +54,7 @@ Namespace V511stoV50.UserAuth
                 '-------------------------------------------------------------------------------
                 ' 指定したインデックス以降で更新対象となるIDを調査
                 '-------------------------------------------------------------------------------
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For iIndex = intStartIndex To .Count - 1
 
                         '-------------------------------------------------------------------------------
@@ -100,6 +100,7 @@ Namespace V511stoV50.UserAuth
                                 '-------------------------------------------------------------------------------
                                 ' 追加、更新情報を移送する
                                 '-------------------------------------------------------------------------------
+                                If iArrayIndex >= iCounterCount Then Exit For
                                 ConvertItem(item, .Item(arrChangeInfoIndex(iArrayIndex)))
                                 iArrayIndex += 1
                         End Select
