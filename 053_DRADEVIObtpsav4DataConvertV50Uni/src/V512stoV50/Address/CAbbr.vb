@@ -65,7 +65,7 @@ Public Class CAbbr
         iCount = 0
         With destList
             'ｺﾝﾊﾞｰﾄの開始位置
-            If intStartIndex >= (.Count - 1) Then GoTo PROC_EXIT
+            If intStartIndex > (.Count - 1) Then GoTo PROC_EXIT
 
             '変更されるべき位置を取得
             For i = intStartIndex To .Count - 1
@@ -97,12 +97,11 @@ Public Class CAbbr
                     End Select
 
                     'ｺﾝﾊﾞｰﾄ可能な送信モードかどうか
-                    If Not IsEnableSendMode(source) Then Continue For
+                    If Not IsEnableSendMode(source) OrElse idx1 >= iCount Then Continue For
 
-                    ' Qualifying source entries must not outnumber the collected slots; one more
-                    ' raises IndexOutOfRangeException on aryEdit. The slot entry is already
-                    ' non-Nothing (its EditFlag was read above), so ConvertItem updates it in
-                    ' place.
+                    ' Qualifying source entries beyond the collected slots are skipped above. The
+                    ' slot entry is already non-Nothing (its EditFlag was read above), so
+                    ' ConvertItem updates it in place.
                     Call ConvertItem(source, destList(aryEdit(idx1)))
 
                     idx1 += 1
