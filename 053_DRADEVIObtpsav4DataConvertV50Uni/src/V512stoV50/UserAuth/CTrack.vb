@@ -60,10 +60,9 @@ Public Class CTrack
         'V50追加された情報(インデックス値を取得)を元の値は維持Source->Dest計算
 
         With destList
-            ' Nothing is copied and 0 is returned unless intStartIndex is at least two places
-            ' before the end of destList. This also holds when exactly one entry lies at or after
-            ' it.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is copied and 0 is returned unless intStartIndex lies before the end of
+            ' destList. One entry at or after it is enough for it to be checked.
+            If intStartIndex < .Count Then
                 For iCnt = intStartIndex To .Count - 1
                     ' Only entries flagged Add or Reserve1 are slots that may be overwritten.
                     ' Their indices are gathered in ascending order.
@@ -89,9 +88,9 @@ Public Class CTrack
                                 , EEditFlag.Deleted
 
                                 ' The dest entry is written in place, so the returned reference is
-                                ' not needed. The source must not hold more qualifying entries
-                                ' than there are gathered slots, or aryIndex(count) runs past its
-                                ' end.
+                                ' not needed. Once every gathered slot is filled, the remaining
+                                ' entries are left out.
+                                If count >= iCount Then Exit For
                                 ConvertItem(sourceItem, .Item(aryIndex(count)))
                                 count = count + 1
                             Case Else
