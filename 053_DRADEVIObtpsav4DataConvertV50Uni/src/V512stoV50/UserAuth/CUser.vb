@@ -37,9 +37,9 @@ Namespace V512stoV50.UserAuth
 			intc0 = 0
 			Dim intc1 As Integer = 0
 			With destList
-				' Nothing is filled unless intStartIndex is below Count - 1. With 10 slots, a
-				' start of 9 or more returns 0.
-				If (intStartIndex < .Count - 1) Then
+				' Nothing is filled unless intStartIndex is below Count. With 10 slots, a
+				' start of 10 or more returns 0.
+				If (intStartIndex < .Count) Then
 					For intIndex = intStartIndex To .Count - 1
 						' Only slots flagged Delete or Empty are reused. They are overwritten in
 						' place, so the list keeps its length and order.
@@ -58,8 +58,7 @@ Namespace V512stoV50.UserAuth
 					If (intc0 > 0) Then
 						For Each source As DataObjectV512s.Device.UserAuth.CUserInfo In sourceList
 							' Sources with any other edit flag are skipped and take no slot.
-							' Callers must not pass more Normal, Add or Modify sources than there
-							' are free slots.
+							' Normal, Add or Modify sources past the last free slot are left out.
 							Select Case source.EditFlag
 								Case _
 									DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -67,6 +66,7 @@ Namespace V512stoV50.UserAuth
 									DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
 									' The existing slot object is passed as dest, so its values
 									' are overwritten rather than replaced.
+									If intc1 >= intc0 Then Exit For
 									CUser.ConvertItem(source, .Item(indexList(intc1)))
 									intc1 += 1
 							End Select
