@@ -115,6 +115,10 @@ Public Class KMShareProxy
         Me.m_AccessPassforSet = GetAccessPassForSetData()
         Dim bdata(MAX_DATA_LEN - 1) As Byte
 
+        If GetMacAddressByBytes().Length = 0 Then
+            lastError = EErrorCode.KMSHARE_ERR_FAILED_GET_MACADDR
+            Return ""
+        End If
         Dim baccesspass() As Byte = GetAccessPassForGetData()
         Dim rtnval As Integer = KMShare_GetData(bdata(0), MAX_DATA_LEN, baccesspass(0), nDataNo)
         Dim lasterr As UInteger = KMShare_GetLastError()
