@@ -84,6 +84,9 @@ Namespace V30toV55.UserAuth
                                 ' The existing destination object is overwritten in place, so
                                 ' destList keeps its order and count. The return value of
                                 ' ConvertItem is not needed here.
+                                If intConvSourceIdx >= intSearchArrayIdx Then
+                                    Exit For
+                                End If
                                 ConvertItem(tmpObj, destList.Item(intSearchArray(intConvSourceIdx)))
                                 intConvSourceIdx = intConvSourceIdx + 1
                             Case Else
