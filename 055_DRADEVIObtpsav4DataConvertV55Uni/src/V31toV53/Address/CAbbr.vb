@@ -45,10 +45,10 @@ Namespace V31toV53.Address
             '最大コピー数の割り出し
             intAbbrCnt = 0
 
-            ' Nothing is copied unless at least two positions remain from intStartIndex. For
-            ' example, with Count 5 the start index must be 3 or lower. An empty destList always
+            ' Nothing is copied unless at least one position remains from intStartIndex. For
+            ' example, with Count 5 the start index must be 4 or lower. An empty destList always
             ' returns 0.
-            If intStartIndex < CType(destList, System.Collections.ICollection).Count - 1 Then
+            If intStartIndex <= CType(destList, System.Collections.ICollection).Count - 1 Then
                 '----------------------------------------------------------------
                 '上書き対象のインデックスを配列にセットする
                 For intCnt As Integer = intStartIndex To CType(destList, System.Collections.ICollection).Count - 1
@@ -81,11 +81,12 @@ Namespace V31toV53.Address
                             Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 '送信可能なもの
                                 If IsEnableSendMode(paramSource) Then
-                                    ' The count doubles as the next slot position. The number of
-                                    ' qualifying source entries must not exceed the number of
-                                    ' slots collected above. The existing object in the slot is
+                                    ' The count doubles as the next slot position. Qualifying
+                                    ' source entries beyond the number of slots collected above
+                                    ' are not copied. The existing object in the slot is
                                     ' overwritten in place, and its EditFlag is taken from the
                                     ' source.
+                                    If intCopySuccessCount >= intAbbrCnt Then Exit For
                                     ConvertItem(paramSource, destList(ArrayAbbrIndex(intCopySuccessCount)))
                                     intCopySuccessCount += 1
                                 End If
