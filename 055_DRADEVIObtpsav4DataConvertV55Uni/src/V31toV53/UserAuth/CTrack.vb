@@ -37,9 +37,9 @@ Partial Public Class CTrack
 
 
 		With destList
-			' When intStartIndex is at or past the last index, no slot is reused and 0 is
+			' When intStartIndex is past the last index, no slot is reused and 0 is
 			' returned.
-			If intStartIndex < .Count - 1 Then
+			If intStartIndex < .Count Then
 				For i = intStartIndex To .Count - 1
 					Select Case .Item(i).EditFlag
 						Case CEnumDefine.EEditFlag.Registered
@@ -58,6 +58,7 @@ Partial Public Class CTrack
 							Case V31Common.CEnumDefine.EEditFlag.Registered, V31Common.CEnumDefine.EEditFlag.Appended, V31Common.CEnumDefine.EEditFlag.Modified
 								' Overwrites the free slot in place, so the destination count does
 								' not grow.
+								If intTrackDestIndex >= intCntTmpArray Then Exit For
 								ConvertItem(Info, .Item(indexTmp(intTrackDestIndex)))
 								intTrackDestIndex = intTrackDestIndex + 1
 							Case V31Common.CEnumDefine.EEditFlag.Deleted
