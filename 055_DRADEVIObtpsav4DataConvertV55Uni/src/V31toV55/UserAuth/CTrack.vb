@@ -25,9 +25,9 @@ Namespace V31toV55.UserAuth
 			Dim intCount As Integer = 0
 
 			Dim intSetCount As Integer = 0
-			' Nothing is converted unless at least two entries lie from intStartIndex on. For
-			' example, with Count 5 intStartIndex must be at most 3, otherwise 0 is returned.
-			If intStartIndex < destList.Count - 1 Then
+			' Nothing is converted unless at least one entry lies from intStartIndex on. For
+			' example, with Count 5 intStartIndex must be at most 4, otherwise 0 is returned.
+			If intStartIndex < destList.Count Then
 				' Collect the indexes of existing entries flagged New or Delete. These become the
 				' slots that receive converted source entries, in index order.
 				For i = intStartIndex To destList.Count - 1
@@ -47,8 +47,9 @@ Namespace V31toV55.UserAuth
 								KM.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified, _
 								KM.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
 								' The n-th source entry flagged New, Modify or Delete overwrites
-								' the n-th collected slot. So flagged source entries must not
-								' outnumber the collected slots.
+								' the n-th collected slot. Once every collected slot is filled, the
+								' rest are left out.
+								If intSetCount >= intCount Then Exit For
 								ConvertItem(oSource, destList(intSameNo(intSetCount)))
 								intSetCount += 1
 							Case Else
