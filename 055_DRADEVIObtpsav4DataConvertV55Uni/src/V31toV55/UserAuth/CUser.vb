@@ -28,8 +28,8 @@ Namespace V31toV55.UserAuth
 
             ' Writes converted source users into existing destination entries instead of adding
             ' new ones, and returns how many were written. Nothing is written unless intStartIndex
-            ' is below the last index of destList.
-            If intStartIndex < (destList.Count - 1) Then
+            ' is at or below the last index of destList.
+            If intStartIndex <= (destList.Count - 1) Then
 
                 ' Only destination entries at or after intStartIndex that are already flagged
                 ' Modify or Add can receive data. Their indexes are collected in list order.
@@ -52,6 +52,7 @@ Namespace V31toV55.UserAuth
                                 ' The n-th source entry flagged None, Add or Modify overwrites the
                                 ' n-th collected destination slot, so both lists are paired purely
                                 ' by order. Entries with other flags are skipped and use no slot.
+                                If intMoveCnt >= intCnt Then Exit For
                                 CUser.ConvertItem(oUser, destList(arrIndex(intMoveCnt)), oAppOption)
                                 intMoveCnt += 1
                         End Select
