@@ -42,7 +42,7 @@ Namespace V32toV31.Address
             Dim intCount As Integer = 0
 
             ' Create TargetCollection
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For intCntIndex = intStartIndex To destList.Count - 1
                     Select Case destList(intCntIndex).EditFlag
                         Case V31Common.CEnumDefine.EEditFlag.Modified, V31Common.CEnumDefine.EEditFlag.Deleted
@@ -67,9 +67,9 @@ Namespace V32toV31.Address
                             Case V32Common.CEnumDefine.EEditFlag.Appended, V32Common.CEnumDefine.EEditFlag.Modified, V32Common.CEnumDefine.EEditFlag.Registered
                                 If IsEnableSendMode(source) Then
                                     ' The slot's EditFlag was already read, so it is not Nothing,
-                                    ' and ConvertItem writes into that object. The number of
-                                    ' accepted sources must not exceed intTargetCnt, or
-                                    ' aryTargetInfo(intCount) is out of range.
+                                    ' and ConvertItem writes into that object. Accepted sources
+                                    ' beyond intTargetCnt are not copied.
+                                    If intCount >= intTargetCnt Then Exit For
                                     ConvertItem(source, destList(aryTargetInfo(intCount)))
                                     intCount += 1
                                 End If
