@@ -79,7 +79,8 @@ Namespace V32toV55.Address
 							EEditFlag.Modified
 								' The send-mode filter here matches CreateCollection, so skipped
 								' entries never use up a slot.
-								If True = IsEnableSendMode(source) Then
+								If True = IsEnableSendMode(source) AndAlso _
+								destUpdateListCount < intUpdateListCount Then
 									' The dest item is not Nothing here, so ConvertItem fills that
 									' existing object instead of creating a new one.
 									ConvertItem(source, dest(intUpdateList( _
