@@ -38,12 +38,12 @@ Namespace V345toV53.Address
 			'Aloocate Index Only Use Overwrite and AddnewItem
 			With destList
 				'Extand if only list secondary not full
-				If (intStartIndex < .Count - 1) Then
+				If (intStartIndex < .Count) Then
 					'Allocata INDEX
 					For index = intStartIndex To .Count - 1
 						' Only slots flagged Add or Overwrite at or after intStartIndex are
-						' reused. The scan runs only when intStartIndex is below the last index,
-						' so for an empty list or a start at the last item nothing is written and
+						' reused. The scan runs only when intStartIndex is within the list,
+						' so for an empty list or a start past the end nothing is written and
 						' 0 is returned.
 						Select Case .Item(index).EditFlag
 							Case DestEnumDefine.EEditFlag.Appended, DestEnumDefine.EEditFlag.Modified
@@ -60,9 +60,8 @@ Namespace V345toV53.Address
 					'Replace Item
 					If tmp > 0 Then
 						' Source entries fill slots in order: the first qualifying entry goes to
-						' sourceIndex(0), the next to sourceIndex(1). Qualifying entries must not
-						' outnumber the tmp collected slots, since sourceIndex has exactly tmp
-						' elements.
+						' sourceIndex(0), the next to sourceIndex(1). Qualifying entries beyond
+						' the tmp collected slots are not copied.
 						For Each List As SourceAddress.CAbbr In sourceList
 							Select Case List.EditFlag
 								' Delete entries are also written into slots, and their flag is
@@ -73,6 +72,7 @@ Namespace V345toV53.Address
 										' The slot already holds an object, so ConvertItem fills
 										' it in place. Fields ConvertItem does not set keep their
 										' old values.
+										If destIndex >= tmp Then Exit For
 										ConvertItem(List, .Item(sourceIndex(destIndex)))
 										destIndex = destIndex + 1
 									End If
