@@ -32,9 +32,8 @@ Namespace V345toV53.UserAuth
 			Dim UpdateIndex() As Integer = Nothing
 
 			With destList
-				' Returns 0 when the start index is at or past the last row, so a start of Count -
-				' 1 also writes nothing.
-				If intStartIndex >= .Count - 1 Then
+				' Returns 0 when the start index is past the last row.
+				If intStartIndex >= .Count Then
 					Return intCntSource
 				End If
 
@@ -61,8 +60,9 @@ Namespace V345toV53.UserAuth
 					' skipped and does not use one.
 					Select Case sourceItem.EditFlag
 						Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
-							' The n-th qualifying source item overwrites the n-th collected slot,
-							' so qualifying source items must not outnumber the slots.
+							' The n-th qualifying source item overwrites the n-th collected slot;
+							' qualifying source items beyond the slots are left out.
+							If intCntSource >= intCnt Then Exit For
 							ConvertItem(sourceItem, .Item(UpdateIndex(intCntSource)), IsMonochrome)
 							intCntSource = intCntSource + 1
 						Case Else
