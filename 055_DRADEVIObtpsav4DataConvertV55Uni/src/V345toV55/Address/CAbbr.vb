@@ -55,9 +55,9 @@ Namespace V345toV55.Address
 			Dim sourceChild As DataObjectV345.Device.Address.CAbbr
 
 			With destList
-				' Nothing is done and 0 is returned unless intStartIndex is below the last index
-				' of destList.
-				If intStartIndex < (.Count - 1) Then
+				' Nothing is done and 0 is returned unless intStartIndex is at or below the last
+				' index of destList.
+				If intStartIndex <= (.Count - 1) Then
 					For intSearchFlag = intStartIndex To (.Count - 1)
 						Select Case .Item(intSearchFlag).EditFlag
 							Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -77,7 +77,7 @@ Namespace V345toV55.Address
 								Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
 									' This is the same send-mode filter as CreateCollection, so
 									' source entries are counted the same way in both paths.
-									If Address.CAbbr.IsEnableSendMode(sourceChild) = True Then
+									If intDestArray < intResultValue AndAlso Address.CAbbr.IsEnableSendMode(sourceChild) = True Then
 										' Each qualifying source entry takes the next unused slot
 										' in order. The dest entry is filled in place, and fields
 										' that ConvertItem does not write keep their earlier
