@@ -50,9 +50,9 @@ Namespace V34toV55.Address
 			Dim intLoopIndex As Integer = 0
 
 			With destList
-				' Nothing is scanned or written unless intStartIndex is below the last index of
-				' destList. In that case the method returns 0.
-				If (intStartIndex < (.Count - 1)) Then
+				' Nothing is scanned or written unless intStartIndex is at most the last index of
+				' destList. Otherwise the method returns 0.
+				If (intStartIndex <= (.Count - 1)) Then
 					For i = intStartIndex To (.Count - 1)
 						Select Case .Item(i).EditFlag
 							Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -73,14 +73,13 @@ Namespace V34toV55.Address
 						'機器設定から1件ずつデータを取得
 						For Each sourceItem As DataObjectV34.Device.Address.CAbbr In sourceList
 							' Only Update, DeleteAdd and Unknown source entries that also pass
-							' IsEnableSendMode use up a slot. There must be at least as many such
-							' entries as there are collected slots, or pendingIndex(iCount) goes
-							' past the end of the array and throws.
+							' IsEnableSendMode use up a slot. Such entries beyond the number of
+							' collected slots are skipped.
 							Select Case sourceItem.EditFlag
 								Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
 									'追加、削除のレコードは対象外とする
 								Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
-									If IsEnableSendMode(sourceItem) = True Then
+									If IsEnableSendMode(sourceItem) = True AndAlso iCount < intLoopIndex Then
 										' The existing slot is passed in, so ConvertItem
 										' overwrites it in place. Its Add or Delete flag is
 										' replaced by the flag mapped from the source entry.
