@@ -52,9 +52,8 @@ Namespace V50toV32.UserAuth
 
             With destList
 
-                ' Returns 0 and leaves destList untouched when intStartIndex is the last index or
-                ' beyond.
-                If intStartIndex < (.Count - 1) Then
+                ' Returns 0 and leaves destList untouched when intStartIndex is past the last index.
+                If intStartIndex <= (.Count - 1) Then
                     ' Only entries flagged Update or Delete are collected as slots, in ascending
                     ' index order.
                     For i = intStartIndex To .Count - 1 Step 1
@@ -81,6 +80,7 @@ Namespace V50toV32.UserAuth
                                 Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
                                     ' Passing an existing object makes ConvertItem overwrite its
                                     ' fields in place, so the return value is not needed here.
+                                    If j >= intChangeCount Then Exit For
                                     CTrack.ConvertItem(source, .Item(intChangeArr(j)))
                                     j += 1
                                 Case Else
