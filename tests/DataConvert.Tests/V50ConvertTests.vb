@@ -49,4 +49,18 @@ Public Class V50ConvertTests
         Assert.True(allowed.IsEnablePrint)
     End Sub
 
+    <Fact>
+    Public Sub MovingTracksStartsOnTheLastSlotAndStopsWhenSlotsRunOut()
+        Dim tracks As V50.UserAuth.CTrackInfoCollection = V20toV50.CConvertDevice.DataDataToV50(V23ConvertTests.NewV20Data(), New CAppOption).Authentication.TrackCollection
+        tracks(0).EditFlag = V50.Common.CEnumDefine.EEditFlag.Registered
+        tracks.Add(tracks(0).Copy())
+        Dim dest As V31.UserAuth.CTrackInfoCollection = V50toV31.UserAuth.CTrack.CreateCollection(tracks)
+        dest(0).EditFlag = V31.Common.CEnumDefine.EEditFlag.Registered
+        dest(1).EditFlag = V31.Common.CEnumDefine.EEditFlag.Appended
+        dest(1).TrackSetting.TrackName = ""
+
+        Assert.Equal(1, V50toV31.UserAuth.CTrack.MoveCollection(tracks, dest, 1))
+        Assert.Equal("Accounting", dest(1).TrackSetting.TrackName)
+    End Sub
+
 End Class
