@@ -35,9 +35,9 @@ Namespace V34toV50.UserAuth
             Dim item As V34UserAuth.CTrackInfo
 
             With destList
-                ' Exit Function returns 0 here. A start index equal to the last index also ends
-                ' here, and nothing is filled.
-                If intStartIndex >= .Count - 1 Then Exit Function
+                ' Exit Function returns 0 here when the start index is past the last index, and
+                ' nothing is filled.
+                If intStartIndex > .Count - 1 Then Exit Function
 
                 For i = intStartIndex To .Count - 1
                     ' Only entries flagged Add or Update get filled. All other entries are skipped

@@ -14,7 +14,7 @@ Public Class CTrack
 
     ''' <summary>
     ''' Fills existing slots in destList instead of building a new list, and returns how many slots
-    ''' were filled. Nothing is written when intStartIndex is not below the last index of destList.
+    ''' were filled. Nothing is written when intStartIndex is past the last index of destList.
     ''' </summary>
     Public Shared Function MoveCollection(ByVal sourceList As DRADEVIO.bt.psa.v4.DataObjectV421.Device.UserAuth.CTrackInfoCollection, ByRef destList As DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.CTrackInfoCollection, ByVal intStartIndex As Integer) As Integer
 
@@ -23,7 +23,7 @@ Public Class CTrack
         Dim intCount As Integer = 0
 
         With destList
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
 
                 For index As Integer = intStartIndex To (.Count - 1)
 
