@@ -63,4 +63,17 @@ Public Class V50ConvertTests
         Assert.Equal("Accounting", dest(1).TrackSetting.TrackName)
     End Sub
 
+    <Fact>
+    Public Sub TrackMovesIntoAnAddedLastEntryAndFillsNoMoreThanItsSlots()
+        Dim v50Tracks As V50.UserAuth.CTrackInfoCollection = V20toV50.CConvertDevice.DataDataToV50(V23ConvertTests.NewV20Data(), New CAppOption).Authentication.TrackCollection
+        v50Tracks(0).TrackSetting.TrackName = "Old"
+        v50Tracks(0).EditFlag = V50.Common.CEnumDefine.EEditFlag.Appended
+        ' Two V2.3 tracks for the one added entry, which is also the last one: the first fills it.
+        Dim v23Tracks As V23.UserAuth.CTrackInfoCollection = V30ConvertTests.NewV23Data().Authentication.TrackCollection
+        v23Tracks.Add(v23Tracks(0))
+
+        Assert.Equal(1, V23toV50.UserAuth.CTrack.MoveCollection(v23Tracks, v50Tracks, 0))
+        Assert.Equal("Accounting", v50Tracks(0).TrackSetting.TrackName)
+    End Sub
+
 End Class
