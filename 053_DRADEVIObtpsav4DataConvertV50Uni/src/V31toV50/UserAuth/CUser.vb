@@ -47,10 +47,10 @@ Namespace V31toV50.UserAuth
             Dim i2 As Integer = 0
 
             With destList
-                ' Entries are collected only when intStartIndex is below .Count - 1. A start index
-                ' at or past the last entry leaves count at zero, so nothing is converted and the
+                ' Entries are collected only when intStartIndex is at or below .Count - 1. A start
+                ' index past the last entry leaves count at zero, so nothing is converted and the
                 ' function returns 0.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' Only destination entries flagged Add or Update are taken as targets.
                         ' Every other flag is skipped and keeps its current data.
@@ -74,13 +74,14 @@ Namespace V31toV50.UserAuth
                 If count > 0 Then
                     ' Source items are paired with targets by position: the nth source item
                     ' flagged Rapid, Unchanged or Update overwrites the nth collected destination
-                    ' entry. The number of such source items must not exceed count.
+                    ' entry. Such source items past the last collected entry are left out.
                     For Each item3 As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.CUserInfo In sourceList
                         Select Case item3.EditFlag
                             ' ╦óÑ╣®¸ Ê«╬¬Ã»®¹
                             Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If i2 >= count Then Exit For
                                 ConvertItem(item3, .Item(listRePrintindex(i2)), oAppOption)
                                 i2 += 1
                             Case Else

@@ -50,7 +50,7 @@ Namespace V32toV50.UserAuth
             With destList
 
                 '変換可能なインデックス取得
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intCnt As Integer = intStartIndex To .Count - 1
                         ' Only Delete and Updata slots may be overwritten. Their indexes are
                         ' collected in list order, so the slots are filled front to back.
@@ -69,12 +69,13 @@ Namespace V32toV50.UserAuth
                     'マスターデータ内に変換可能な要素がある場合
                     If intChangeMasterCount > 0 Then
                         ' Source items marked Add, ChangeOrder or Updata are written one by one,
-                        ' in source order, into the collected slots. Any other source item uses no
-                        ' slot.
+                        ' in source order, into the collected slots, until none are left. Any other
+                        ' source item uses no slot.
                         For Each source As DataObjectV32.Device.UserAuth.CUserInfo In sourceList
                             Select Case source.EditFlag
                                 Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '変換開始
+                                    If intDestIndex >= intChangeMasterCount Then Exit For
                                     ConvertItem(source, destList(intChangeMasterIndexList(intDestIndex)), oAppOption)
                                     intDestIndex += 1
                             End Select

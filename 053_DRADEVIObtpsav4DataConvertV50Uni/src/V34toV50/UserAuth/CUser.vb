@@ -35,9 +35,9 @@ Public Class CUser
         Dim intSourceCnt As Integer = 0
 
         With destList
-            ' Nothing is moved unless at least two destination items lie from intStartIndex on.
-            ' With Count 5, a start of 3 scans items 3 and 4, but a start of 4 does nothing.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved unless at least one destination item lies from intStartIndex on.
+            ' With Count 5, a start of 4 scans item 4, but a start of 5 does nothing.
+            If intStartIndex <= .Count - 1 Then
                 For intCnt = intStartIndex To .Count - 1
 
                     Select Case .Item(intCnt).EditFlag
@@ -60,13 +60,14 @@ Public Class CUser
                 If intIndexUB > 0 Then
 
                     ' The nth source item flagged None, Insert or Update overwrites the nth
-                    ' collected slot. The number of such source items must not exceed the
-                    ' collected slots, or intIndexList is read past its end.
+                    ' collected slot. Such source items past the last collected slot are left
+                    ' out.
                     For Each objDeskInfo As DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.CUserInfo In sourceList
 
                         Select Case objDeskInfo.EditFlag
                             Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
 
+                                If intSourceCnt >= intIndexUB Then Exit For
                                 ConvertItem(objDeskInfo, .Item(intIndexList(intSourceCnt)), oAppOption)
                                 intSourceCnt += 1
 

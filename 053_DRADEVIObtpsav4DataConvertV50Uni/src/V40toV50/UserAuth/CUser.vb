@@ -39,10 +39,10 @@ Public Class CUser
         Dim intCount As Integer = 0
 
         With destList
-            ' Nothing is copied, and 0 is returned, unless at least two entries remain from
-            ' intStartIndex on. For example, with Count 5, intStartIndex 3 proceeds but 4 does
+            ' Nothing is copied, and 0 is returned, unless at least one entry remains from
+            ' intStartIndex on. For example, with Count 5, intStartIndex 4 proceeds but 5 does
             ' not.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 ' Collects, in order, the destination indexes flagged ADD_ITEM or UPDATE_ITEM.
                 ' These are the only slots that receive converted data.
                 For i = intStartIndex To .Count - 1
@@ -64,6 +64,7 @@ Public Class CUser
                         Select Case originalUserInfo.EditFlag
                             Case V40.Device.Common.CEnumDefine.EEditFlag.Appended, V40.Device.Common.CEnumDefine.EEditFlag.Appended, V40.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' 追加・更新
+                                If intCount >= intCurrentIndex Then Exit For
                                 ConvertItem(originalUserInfo, .Item(intWk(intCount)), oAppOption)
                                 intCount = intCount + 1
                             Case V40.Device.Common.CEnumDefine.EEditFlag.Deleted

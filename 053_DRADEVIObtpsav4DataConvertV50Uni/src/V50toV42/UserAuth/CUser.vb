@@ -36,9 +36,9 @@ Public Class CUser
         Dim k As Integer = 0
 
         With destList
-            ' Nothing is written, and 0 is returned, unless intStartIndex is below the last index.
-            ' So a start on the last entry or past the end leaves destList untouched.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is written, and 0 is returned, unless intStartIndex is at or below the last
+            ' index. So a start past the end leaves destList untouched.
+            If intStartIndex <= .Count - 1 Then
                 ' Collect, in list order, the indexes of entries read from the device as new or
                 ' bundled. These are the only entries that receive converted data.
                 For i = intStartIndex To .Count - 1
@@ -60,7 +60,8 @@ Public Class CUser
                 If intConvertCount > 0 Then
                     ' Sources are paired with the collected targets by order. The k-th source
                     ' flagged NO_EDITED, NEW_EDITED or BUNDLE_EDITED is written into entry
-                    ' intTargetIndex(k). Sources with other flags are skipped and use no target.
+                    ' intTargetIndex(k). Sources with other flags are skipped and use no target,
+                    ' and qualifying sources past the last target are left out.
                     ' Example: with start 2 and targets at 3 and 5, the first two qualifying
                     ' sources fill entries 3 and 5.
                     For Each objSource As DataObjectV50.Device.UserAuth.CUserInfo In sourceList
@@ -68,6 +69,7 @@ Public Class CUser
                             Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If k >= intConvertCount Then Exit For
                                 ConvertItem(objSource, .Item(intTargetIndex(k)), oAppOption)
                                 k = k + 1
                         End Select
