@@ -76,4 +76,18 @@ Public Class V50ConvertTests
         Assert.Equal("Accounting", v50Tracks(0).TrackSetting.TrackName)
     End Sub
 
+    <Fact>
+    Public Sub UsersCheckedInFromTheLastEntryFillItsSlotAndNoFurther()
+        ' The V5.0 list's last entry is the only Add slot from the start on: the first V2.0 user
+        ' fills it, and the second finds no slot left.
+        Dim opt As New CAppOption
+        Dim users As V20.UserAuth.CUserInfoCollection = V23ConvertTests.NewV20Data().Authentication.UserCollection
+        Dim dest As V50.UserAuth.CUserInfoCollection = V20toV50.UserAuth.CUser.CreateCollection(users, opt)
+        dest(1).EditFlag = V50.Common.CEnumDefine.EEditFlag.Appended
+        dest(1).AuthUserSetting.UserName = "free"
+
+        Assert.Equal(1, V20toV50.UserAuth.CUser.MoveCollection(users, dest, 1, opt))
+        Assert.Equal("alice", dest(1).AuthUserSetting.UserName)
+    End Sub
+
 End Class
