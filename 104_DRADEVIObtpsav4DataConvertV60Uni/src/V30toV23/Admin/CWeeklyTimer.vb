@@ -39,7 +39,7 @@ Namespace V30toV23.Admin
 		Public Shared Function ConvertList( _
 				ByVal sourceList As V30Permanent.Parameter.CWeeklyTimerSettingCollection _
 		) As DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection
-			Return ConvertList(sourceList)
+			Return DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertList(sourceList)
 		End Function
 
 		''' <summary>
