@@ -51,4 +51,18 @@ Public Class V55ConvertTests
         Assert.Equal("Off", user.AuthUserSetting.FunctionLimit.EnablePrint2)
     End Sub
 
+    <Fact>
+    Public Sub MoveCollectionFillsAStartOnTheLastSlotAndStopsWhenTheSlotsRunOut()
+        ' One destination slot, the start on it: the first source entry fills it, the others are left.
+        Dim abbrs As New V55.Address.CAbbrCollection
+        abbrs.Add(New V55.Address.CAbbr With {.EditFlag = V55.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V30toV55.Address.CAbbr.MoveCollection(V31ConvertTests.NewV30Data().Address.AbbrCollection, abbrs, 0))
+        Assert.Equal("Sales", abbrs(0).Name)
+
+        Dim users As New V55.UserAuth.CUserInfoCollection
+        users.Add(New V55.UserAuth.CUserInfo With {.EditFlag = V55.Common.CEnumDefine.EEditFlag.Registered})
+        Assert.Equal(1, V34toV55.UserAuth.CUser.MoveCollection(V34ConvertTests.NewV34Data().Authentication.UserCollection, users, 0, New CAppOption))
+        Assert.Equal("alice", users(0).AuthUserSetting.UserName)
+    End Sub
+
 End Class
