@@ -42,9 +42,9 @@ Namespace V30toV50.Address
             Dim intIndexCount As Integer = 0
             Dim intCount As Integer = 0
 
-            ' When intStartIndex is the last index of destList or beyond, nothing is touched and 0
-            ' is returned.
-            If intStartIndex < destList.Count - 1 Then
+            ' When intStartIndex is beyond the last index of destList, nothing is touched and 0 is
+            ' returned.
+            If intStartIndex <= destList.Count - 1 Then
                 For idx = intStartIndex To destList.Count - 1
                     ' These flags are from the V50 enum. The unqualified CEnumDefine used for the
                     ' source flags below resolves to the V30 enum through the Imports.
@@ -60,12 +60,11 @@ Namespace V30toV50.Address
                 Next
 
                 If intIndexCount > 0 Then
-                    ' Qualifying source entries must not outnumber the collected slots, otherwise
-                    ' intIndexList(intCount) runs past the end and throws.
+                    ' Qualifying source entries beyond the collected slots are not transferred.
                     For Each source As v3.DataObjectV30.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
                             Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Deleted
-                                If IsEnableSendMode(source) Then
+                                If IsEnableSendMode(source) AndAlso intCount < intIndexCount Then
                                     '挿入・削除のデータで有効なデータを転送する
                                     ConvertItem(source, destList(intIndexList(intCount)))
                                     intCount += 1
