@@ -90,4 +90,21 @@ Public Class V50ConvertTests
         Assert.Equal("alice", dest(1).AuthUserSetting.UserName)
     End Sub
 
+    <Fact>
+    Public Sub AnAddressMoveStartingOnTheLastEntryFillsItAndStopsThere()
+        ' Up through V3.0: the V5.0 list's only free slot is its last entry, and all three V2.0
+        ' entries qualify for it.
+        Dim v50Abbrs = V20toV50.CConvertDevice.DataDataToV50(V23ConvertTests.NewV20Data(), New CAppOption).Address.AbbrCollection
+        v50Abbrs(2).EditFlag = V50.Common.CEnumDefine.EEditFlag.Appended
+        Assert.Equal(1, V20toV50.Address.CAbbr.MoveCollection(V23ConvertTests.NewV20Data().Address.AbbrCollection, v50Abbrs, 2))
+        Assert.Equal("Sales", v50Abbrs(2).Name)
+
+        ' Down to V3.1 likewise.
+        Dim v31Abbrs = V50toV31.Address.CAbbr.Convert(v50Abbrs)
+        v31Abbrs(2).EditFlag = V31.Common.CEnumDefine.EEditFlag.Modified
+        v31Abbrs(2).Name = "Old"
+        Assert.Equal(1, V50toV31.Address.CAbbr.MoveCollection(v50Abbrs, v31Abbrs, 2))
+        Assert.Equal("Sales", v31Abbrs(2).Name)
+    End Sub
+
 End Class
