@@ -207,8 +207,8 @@ Namespace V50toV31.UserAuth
                             dest.PublicUserSetting.BwPrint.IsPrint = False
                         End If
 
-                        'ColorSend.IsSend を false に設定する条件は Scan　および Fax 送信の Enabled が "Off" であること
-                        If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
+                        'ColorSend.IsSend を false に設定する条件は Scan　および Fax 送信の Enabled が "Off" か "BlackOnly" であること
+                        If (.EnableScan2 = "Off" OrElse .EnableScan2 = "BlackOnly") AndAlso (.EnableFaxSend2 = "Off" OrElse .EnableFaxSend2 = "BlackOnly") Then
                             ' As an example, Scan "Off" with Fax Nothing still leaves colour
                             ' sending on.
                             dest.PublicUserSetting.ColorSend.IsSend = False

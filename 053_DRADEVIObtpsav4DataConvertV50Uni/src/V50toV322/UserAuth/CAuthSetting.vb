@@ -210,9 +210,10 @@ Public Class CAuthSetting
                             dest.PublicUserSetting.BwPrint.IsPrint = False
                         End If
 
-                        ' Sending is off only when both scan and fax send are "Off". For example,
-                        ' EnableScan2 = "Off" with EnableFaxSend2 = "All" gives IsSend = True.
-                        If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
+                        ' Sending is off only when scan and fax send are each "Off" or "BlackOnly".
+                        ' For example, EnableScan2 = "Off" with EnableFaxSend2 = "All" gives
+                        ' IsSend = True.
+                        If (.EnableScan2 = "Off" OrElse .EnableScan2 = "BlackOnly") AndAlso (.EnableFaxSend2 = "Off" OrElse .EnableFaxSend2 = "BlackOnly") Then
                             dest.PublicUserSetting.ColorSend.IsSend = False
                         Else
                             dest.PublicUserSetting.ColorSend.IsSend = True

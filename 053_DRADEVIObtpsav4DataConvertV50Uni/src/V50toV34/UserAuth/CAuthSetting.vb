@@ -271,7 +271,7 @@ Public Class CAuthSetting
                         End If
 
                         ' SAN ON or Fax が offSAは無視
-                        If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
+                        If (.EnableScan2 = "Off" OrElse .EnableScan2 = "BlackOnly") AndAlso (.EnableFaxSend2 = "Off" OrElse .EnableFaxSend2 = "BlackOnly") Then
                             dest.PublicUserSetting.ColorSend.IsSend = False
                         Else
                             dest.PublicUserSetting.ColorSend.IsSend = True

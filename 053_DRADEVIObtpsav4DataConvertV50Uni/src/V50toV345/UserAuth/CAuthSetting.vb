@@ -223,11 +223,11 @@ Namespace V50toV345.UserAuth
                                 dest.PublicUserSetting.BwPrint.IsPrint = False
                             End If
 
-                            ' Sending is turned off only when both scan and fax send are "Off".
-                            ' For example, EnableScan2 = "Off" with EnableFaxSend2 = "All" gives
-                            ' IsSend True.
-                            If .EnableScan2 = "Off" AndAlso _
-                                .EnableFaxSend2 = "Off" Then
+                            ' Sending is turned off only when scan and fax send are each "Off" or
+                            ' "BlackOnly". For example, EnableScan2 = "Off" with EnableFaxSend2 =
+                            ' "All" gives IsSend True.
+                            If (.EnableScan2 = "Off" OrElse .EnableScan2 = "BlackOnly") AndAlso _
+                                (.EnableFaxSend2 = "Off" OrElse .EnableFaxSend2 = "BlackOnly") Then
                                 dest.PublicUserSetting.ColorSend.IsSend = False
                             Else
                                 dest.PublicUserSetting.ColorSend.IsSend = True

@@ -204,10 +204,10 @@ Public Class CAuthSetting
                             dest.PublicUserSetting.BwPrint.IsPrint = False
                         End If
 
-                        ' Colour sending is turned off only when scan and fax send are both
-                        ' exactly "Off". For example, scan "Off" with fax send "BlackOnly" still
+                        ' Colour sending is turned off only when scan and fax send are each "Off"
+                        ' or "BlackOnly". For example, scan "Off" with fax send "All" still
                         ' allows it.
-                        If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
+                        If (.EnableScan2 = "Off" OrElse .EnableScan2 = "BlackOnly") AndAlso (.EnableFaxSend2 = "Off" OrElse .EnableFaxSend2 = "BlackOnly") Then
                             dest.PublicUserSetting.ColorSend.IsSend = False
                         Else
                             dest.PublicUserSetting.ColorSend.IsSend = True

@@ -241,9 +241,10 @@ Namespace V50toV401.UserAuth
                                 dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = False
                             End If
-                            ' Colour sending stays on unless both scan and fax send are "Off". For
-                            ' example, Scan "BlackOnly" with FaxSend "Off" gives True.
-                            If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
+                            ' Colour sending stays on unless scan and fax send are each "Off" or
+                            ' "BlackOnly". For example, Scan "BlackOnly" with FaxSend "Off" gives
+                            ' False.
+                            If (.EnableScan2 = "Off" OrElse .EnableScan2 = "BlackOnly") AndAlso (.EnableFaxSend2 = "Off" OrElse .EnableFaxSend2 = "BlackOnly") Then
                                 dest.PublicUserSetting.ColorSend.IsSend = False
                             Else
                                 dest.PublicUserSetting.ColorSend.IsSend = True

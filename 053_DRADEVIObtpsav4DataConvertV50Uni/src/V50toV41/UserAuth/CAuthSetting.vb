@@ -256,9 +256,9 @@ Public Class CAuthSetting
                         'カラー送信
                         'スキャン機能
                         'FAX機能
-                        If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
-                            ' ColorSend is off only when both scan and fax are "Off". For example,
-                            ' EnableScan2 "Off" with EnableFaxSend2 set to anything else gives
+                        If (.EnableScan2 = "Off" OrElse .EnableScan2 = "BlackOnly") AndAlso (.EnableFaxSend2 = "Off" OrElse .EnableFaxSend2 = "BlackOnly") Then
+                            ' ColorSend is off only when scan and fax are each "Off" or "BlackOnly".
+                            ' For example, EnableScan2 "Off" with EnableFaxSend2 "All" gives
                             ' True.
                             dest.PublicUserSetting.ColorSend.IsSend = False
                         Else

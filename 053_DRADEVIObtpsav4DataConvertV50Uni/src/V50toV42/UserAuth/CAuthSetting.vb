@@ -206,10 +206,10 @@ Namespace V50toV42.UserAuth
                                 dest.PublicUserSetting.BwPrint.IsPrint = False
                             End If
 
-                            ' Color sending is turned off only when both scan and fax send are
-                            ' "Off". Any other combination turns it on, replacing the copied
-                            ' IsSend.
-                            If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
+                            ' Color sending is turned off only when scan and fax send are each
+                            ' "Off" or "BlackOnly". Any other combination turns it on, replacing
+                            ' the copied IsSend.
+                            If (.EnableScan2 = "Off" OrElse .EnableScan2 = "BlackOnly") AndAlso (.EnableFaxSend2 = "Off" OrElse .EnableFaxSend2 = "BlackOnly") Then
                                 dest.PublicUserSetting.ColorSend.IsSend = False
                             Else
                                 dest.PublicUserSetting.ColorSend.IsSend = True

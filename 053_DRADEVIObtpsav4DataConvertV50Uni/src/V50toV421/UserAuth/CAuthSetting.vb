@@ -219,8 +219,8 @@ Namespace V50toV421.UserAuth
                                 dest.PublicUserSetting.BwPrint.IsPrint = False
                             End If
                             'Check the ColourSend Pemission.
-                            If .EnableScan2 = "Off" AndAlso _
-                               .EnableFaxSend2 = "Off" Then
+                            If (.EnableScan2 = "Off" OrElse .EnableScan2 = "BlackOnly") AndAlso _
+                               (.EnableFaxSend2 = "Off" OrElse .EnableFaxSend2 = "BlackOnly") Then
                                 dest.PublicUserSetting.ColorSend.IsSend = False
                             Else
                                 dest.PublicUserSetting.ColorSend.IsSend = True

@@ -247,9 +247,9 @@ Namespace V50toV422.UserAuth
                             End If
 
                             'カラー送信
-                            If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
-                                ' Colour send is off only when Scan and FaxSend are both "Off";
-                                ' Scan "Off" with FaxSend "All" gives True.
+                            If (.EnableScan2 = "Off" OrElse .EnableScan2 = "BlackOnly") AndAlso (.EnableFaxSend2 = "Off" OrElse .EnableFaxSend2 = "BlackOnly") Then
+                                ' Colour send is off only when Scan and FaxSend are each "Off" or
+                                ' "BlackOnly"; Scan "Off" with FaxSend "All" gives True.
                                 dest.PublicUserSetting.ColorSend.IsSend = False
                             Else
                                 dest.PublicUserSetting.ColorSend.IsSend = True

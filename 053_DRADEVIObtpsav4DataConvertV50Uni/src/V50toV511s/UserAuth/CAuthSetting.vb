@@ -235,10 +235,10 @@ Namespace V50toV511s.UserAuth
                             dest.PublicUserSetting.BwPrint.IsPrint = False
                         End If
 
-                        ' Colour send is turned off only when both scan and fax send are "Off".
-                        ' Either one in any other state keeps it on.
-                        If source.PublicUserSetting.FunctionLimit.EnableScan2 = "Off" AndAlso _
-                            source.PublicUserSetting.FunctionLimit.EnableFaxSend2 = "Off" Then
+                        ' Colour send is turned off only when scan and fax send are each "Off" or
+                        ' "BlackOnly". Either one in any other state keeps it on.
+                        If (source.PublicUserSetting.FunctionLimit.EnableScan2 = "Off" OrElse source.PublicUserSetting.FunctionLimit.EnableScan2 = "BlackOnly") AndAlso _
+                            (source.PublicUserSetting.FunctionLimit.EnableFaxSend2 = "Off" OrElse source.PublicUserSetting.FunctionLimit.EnableFaxSend2 = "BlackOnly") Then
                             dest.PublicUserSetting.ColorSend.IsSend = False
                         Else
                             dest.PublicUserSetting.ColorSend.IsSend = True

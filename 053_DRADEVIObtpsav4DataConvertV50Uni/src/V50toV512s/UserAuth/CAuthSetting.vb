@@ -258,9 +258,9 @@ Namespace V50toV512s.UserAuth
 
                             End If
 
-                            If (.EnableScan2 = "Off") AndAlso (.EnableFaxSend2 = "Off") Then
-                                ' Colour send is off only when both scan and fax send are exactly
-                                ' "Off". Any other value in either field turns it on.
+                            If (.EnableScan2 = "Off" OrElse .EnableScan2 = "BlackOnly") AndAlso (.EnableFaxSend2 = "Off" OrElse .EnableFaxSend2 = "BlackOnly") Then
+                                ' Colour send is off only when scan and fax send are each "Off" or
+                                ' "BlackOnly". Any other value in either field turns it on.
                                 dest.PublicUserSetting.ColorSend.IsSend = False
                             Else
                                 dest.PublicUserSetting.ColorSend.IsSend = True
