@@ -107,4 +107,38 @@ Public Class V50ConvertTests
         Assert.Equal("Sales", v31Abbrs(2).Name)
     End Sub
 
+    <Fact>
+    Public Sub PublicUserColourRightsFollowItsLimitsDownTheOlderFormats()
+        Dim opt As New CAppOption
+        Dim v50Data As V50.CDeviceData = V20toV50.CConvertDevice.DataDataToV50(V23ConvertTests.NewV20Data(), opt)
+        Dim limit = v50Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit
+        limit.EnablePrint2 = "Off"
+        limit.EnablePrintSend2 = "Off"
+        limit.EnableCopy2 = "BlackOnly"
+        limit.EnableScan2 = "BlackOnly"
+        limit.EnableFaxSend2 = "Off"
+        Dim v322User = V50toV322.CConvertDevice.DataDataToV322(v50Data, opt).Authentication.AuthSetting.PublicUserSetting
+        Dim v345User = V50toV345.CConvertDevice.DataDataToV345(v50Data, opt).Authentication.AuthSetting.PublicUserSetting
+        Dim v421User = V50toV421.CConvertDevice.DataDataToV421(v50Data, opt).Authentication.AuthSetting.PublicUserSetting
+        Dim v422User = V50toV422.CConvertDevice.DataDataToV422(v50Data, opt).Authentication.AuthSetting.PublicUserSetting
+        Assert.False(v322User.ColorPrint.IsPrint Or v345User.ColorPrint.IsPrint Or v421User.ColorPrint.IsPrint Or v422User.ColorPrint.IsPrint)
+        Assert.True(v322User.BwPrint.IsPrint And v345User.BwPrint.IsPrint And v421User.BwPrint.IsPrint And v422User.BwPrint.IsPrint)
+        Assert.False(V50toV30.CConvertDevice.DataDataToV30(v50Data, opt).Authentication.AuthSetting.PublicUserSetting.ColorSend.IsSend)
+        Assert.False(v421User.ColorSend.IsSend)
+
+        limit.EnableCopy2 = "Off"
+        v345User = V50toV345.CConvertDevice.DataDataToV345(v50Data, opt).Authentication.AuthSetting.PublicUserSetting
+        v421User = V50toV421.CConvertDevice.DataDataToV421(v50Data, opt).Authentication.AuthSetting.PublicUserSetting
+        Assert.False(v345User.ColorPrint.IsPrint Or v421User.ColorPrint.IsPrint Or v421User.BwPrint.IsPrint)
+    End Sub
+
+    <Fact>
+    Public Sub PublicUserKeepsItsOwnFunctionLimitsUpFromV41()
+        Dim v41Data = DRADEVIO.bt.psa.v4.DataConvertV41.UnityToUnity.V20toV41.CConvertDevice.DataDataToV41(V23ConvertTests.NewV20Data())
+        v41Data.Authentication.AuthSetting.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser = True
+        v41Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit.IsEnableWebBrowser = False
+        Dim v50User = V41toV50.CConvertDevice.DataDataToV50(v41Data, New CAppOption).Authentication.AuthSetting.PublicUserSetting
+        Assert.False(v50User.FunctionLimit.IsEnableWebBrowser)
+    End Sub
+
 End Class
