@@ -389,9 +389,8 @@ Namespace V322toV53.UserAuth
             With ConvertList
                 'SetValue
                 .Index = source.Index
-                ' Converted with CType directly, so ChengeBoolean's empty-to-False rule does not
-                ' apply here.
-                .IsEntryInfo = CType(source.Entry, Boolean)
+                ' Converted with ChengeBoolean, so an empty value becomes False.
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
 
