@@ -394,9 +394,7 @@ Namespace V30toV53.UserAuth
             Dim ret As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With ret
                 .Index = source.Index
-                ' Converted with CBool directly, without the empty-value handling of
-                ' ChengeBoolean.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

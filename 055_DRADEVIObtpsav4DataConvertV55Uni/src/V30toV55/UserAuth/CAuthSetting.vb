@@ -433,7 +433,7 @@ Namespace V30toV55.UserAuth
 
             With tmp
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

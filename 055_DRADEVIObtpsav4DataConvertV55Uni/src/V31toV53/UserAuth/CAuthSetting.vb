@@ -334,7 +334,7 @@ Namespace V31toV53.UserAuth
                 .Index = source.Index
                 ' Entry is converted here, while the domain-list conversion above copies it as it
                 ' is.
-                .IsEntryInfo = CType(source.Entry, Boolean)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -529,9 +529,7 @@ Namespace V31toV55.UserAuth
 
             With dest
                 .Index = source.Index
-                ' Entry goes through CBool directly, not ChengeBoolean, so it must hold a value
-                ' CBool accepts.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = UnityToUnity.V31toV55.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

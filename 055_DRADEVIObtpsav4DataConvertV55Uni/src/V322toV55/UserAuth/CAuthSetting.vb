@@ -345,7 +345,7 @@ Namespace V322toV55.UserAuth
             With dest
                 ' The Index comes from the source domain, not from iServerCount in ConvertItem.
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

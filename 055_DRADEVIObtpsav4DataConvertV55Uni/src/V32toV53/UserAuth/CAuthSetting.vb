@@ -351,7 +351,7 @@ Namespace V32toV53.UserAuth
             With objAuthenticationServerInfo
                 ' Server種別(Active Directory) の場合
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = DRADEVIO.bt.psa.v4.DataConvertV55.UnityToUnity.V32toV53.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

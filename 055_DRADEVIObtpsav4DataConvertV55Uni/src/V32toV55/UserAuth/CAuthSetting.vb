@@ -347,9 +347,7 @@ Namespace V32toV55.UserAuth
                 ' The Index comes from the source domain entry and is not renumbered. The padding
                 ' loop in ConvertItem starts from its own counter, not from this value.
                 .Index = source.Index
-                ' Entry goes through CType directly, without the empty-string guard that
-                ' ChengeBoolean applies.
-                .IsEntryInfo = CType(source.Entry, Boolean)
+                .IsEntryInfo = DRADEVIO.bt.psa.v4.DataConvertV55.UnityToUnity.V32toV55.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

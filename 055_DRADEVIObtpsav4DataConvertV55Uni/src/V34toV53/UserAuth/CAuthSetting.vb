@@ -362,9 +362,7 @@ Namespace V34toV53.UserAuth
             Dim dest As New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With dest
                 .Index = source.Index
-                ' Entry must be valid Boolean text. Unlike ChengeBoolean, CBool throws on an empty
-                ' string.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

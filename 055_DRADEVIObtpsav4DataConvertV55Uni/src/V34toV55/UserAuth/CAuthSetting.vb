@@ -392,8 +392,7 @@ Namespace V34toV55.UserAuth
 			With newAuthenticationServerInfo
 				' Later entries keep their V34 numbering, not the position given by intRow.
 				.Index = source.Index					'V34 階層の何番目か
-				' Entry is cast directly, without the blank-to-False handling of ChengeBoolean.
-				.IsEntryInfo = CType(source.Entry, Boolean)
+				.IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
 				.ServerType = "ActiveDirectory"
 				.ServerName = source.ActiveDirectoryDomain
 				.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -306,8 +306,7 @@ Public Class CAuthSetting
         Dim result As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo()
         With result
             .Index = source.Index
-            ' CBool throws InvalidCastException when Entry cannot be read as a Boolean.
-            .IsEntryInfo = CBool(source.Entry)
+            .IsEntryInfo = ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -332,9 +332,7 @@ Namespace V40toV55.UserAuth
 
             With dest
                 .Index = source.Index
-                ' Uses CBool directly rather than ChengeBoolean, so an empty or non-Boolean Entry
-                ' string raises InvalidCastException instead of giving False.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = UnityToUnity.V40toV55.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
