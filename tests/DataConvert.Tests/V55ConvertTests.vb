@@ -65,4 +65,21 @@ Public Class V55ConvertTests
         Assert.Equal("alice", users(0).AuthUserSetting.UserName)
     End Sub
 
+    <Fact>
+    Public Sub ActiveDirectoryDomainWithEmptyEntryConvertsUnregistered()
+        Dim v322Data = V322ConvertTests.NewV322Data()
+        v322Data.Authentication.AuthSetting.AuthMode.AuthType = "Server"
+        Dim server = v322Data.Authentication.AuthSetting.AuthMode.ServerSetting
+        server.ServerType = "ActiveDirectory"
+        Dim domain As New DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo
+        domain.Index = "2"
+        domain.Entry = ""
+        domain.ActiveDirectoryDomain = "branch.example"
+        server.ActiveDirectoryDomainInfoList.Add(domain)
+
+        Dim servers = V322toV53.CConvertDevice.DataDatatoV53(v322Data, New CAppOption, False).Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList
+        Assert.Equal("branch.example", servers(1).ServerName)
+        Assert.False(servers(1).IsEntryInfo)
+    End Sub
+
 End Class
