@@ -48,8 +48,8 @@ Namespace V30toV55.UserAuth
             Dim intConvSourceIdx As Integer = 0
 
             ' Only entries from intStartIndex to the end of destList are scanned, and nothing is
-            ' converted unless intStartIndex is below the last index.
-            If intStartIndex < destList.Count - 1 Then
+            ' converted unless intStartIndex is at or below the last index.
+            If intStartIndex <= destList.Count - 1 Then
                 ' 変換先のコレクションを走査する
                 For i = intStartIndex To destList.Count - 1
                     ' Only Update and Delete entries in destList can receive converted data. For

@@ -39,9 +39,9 @@ Namespace V32toV55.UserAuth
             intDestEditPos = 0
             intDestCount = 0
             With destList
-                ' Nothing is moved unless intStartIndex is below the last index. With Count 5, a
-                ' start of 4 or more returns 0 and leaves destList unchanged.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved unless intStartIndex is at or below the last index. With Count 5, a
+                ' start of 5 or more returns 0 and leaves destList unchanged.
+                If intStartIndex <= .Count - 1 Then
                     'Get Edit Position
                     For i = intStartIndex To .Count - 1
                         ' Collects in order the destination positions marked Add or Edit. None and
@@ -65,14 +65,14 @@ Namespace V32toV55.UserAuth
                     If intDestEditPos > 0 Then
                         ' The n-th source item marked None, Add or Edit overwrites the n-th
                         ' collected destination position. Source items marked Delete use up no
-                        ' position. destList must have at least as many Add or Edit entries as
-                        ' there are such source items, otherwise arrDestEditPos is indexed past
-                        ' its end.
+                        ' position. Such source items beyond the collected Add or Edit entries are
+                        ' left out.
                         For Each itemSource As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CTrackInfo In sourceList
                             Select Case itemSource.EditFlag
                                 Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If intDestCount >= intDestEditPos Then Exit For
                                     ConvertItem(itemSource, .Item(arrDestEditPos(intDestCount)))
                                     intDestCount += 1
                             End Select

@@ -33,9 +33,9 @@ Namespace V401toV53.UserAuth
 			Dim sourceItemNo As Integer = 0
 
 			With destList
-				' Nothing is scanned unless intStartIndex is below .Count - 1; for a list of 5
-				' items, 3 is the highest start index that scans.
-				If intStartIndex < .Count - 1 Then
+				' Nothing is scanned unless intStartIndex is at or below .Count - 1; for a list of 5
+				' items, 4 is the highest start index that scans.
+				If intStartIndex <= .Count - 1 Then
 					'対象を検索
 					For i = intStartIndex To .Count - 1
 						' Only items flagged Modify or Add become target slots, kept in list
@@ -55,6 +55,7 @@ Namespace V401toV53.UserAuth
 						For Each sourceItem As SrcUserAuth.CTrackInfo In sourceList
 							Select Case sourceItem.EditFlag
 								Case SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Registered
+									If sourceItemNo >= sourceItemIndexCnt Then Exit For
 									ConvertItem(sourceItem, .Item(sourceItemIndex(sourceItemNo)))
 									sourceItemNo += 1
 							End Select

@@ -46,7 +46,7 @@ Namespace V401toV55.UserAuth
             Dim dataSource As V401.CTrackInfo
             With destList
                 ' ** コレクション内を検索 **
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
 
                     ' ** 更新または挿入対象のインデックスを取得 **
                     For intEditIndex = intStartIndex To .Count - 1
@@ -92,6 +92,7 @@ Namespace V401toV55.UserAuth
 
                             End Select
                             ' ** 事前に取得しておいた対象インデックス **
+                            If intResultCount >= intTargetCount Then Exit For
                             ConvertItem(dataSource, .Item(aryTarget(intResultCount)))
                             ' ***********************************
                             intResultCount += 1

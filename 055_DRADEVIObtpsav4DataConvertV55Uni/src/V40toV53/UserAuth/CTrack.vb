@@ -54,7 +54,7 @@ Namespace V40toV53.UserAuth
 			With destList
 
 				' 先頭画面位置以降の登録済みデータの位置を保持
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					' Records, in order, the positions from intStartIndex onward whose entries are
 					' flagged Add_to_N or Update_to_O; these are the slots the source items fill.
 					For intIdx As Integer = intStartIndex To .Count - 1
@@ -87,6 +87,7 @@ Namespace V40toV53.UserAuth
 
 								' The existing dest item is converted in place, so the return
 								' value is not needed.
+								If intMoveCount >= intCnt Then Exit For
 								ConvertItem(sourceItem, .Item(intGetIndex(intMoveCount)))
 								intMoveCount += 1
 

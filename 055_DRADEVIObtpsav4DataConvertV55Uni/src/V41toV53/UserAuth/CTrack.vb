@@ -33,10 +33,10 @@ Public Class CTrack
         Dim intSourceIndex As Integer = 0
 
         With destList
-            ' Slots are only collected when intStartIndex is below the last index. Example: flags
+            ' Slots are only collected when intStartIndex is at or below the last index. Example: flags
             ' Delete, None, Clear, Delete at indexes 2 to 5 with start 2 give target slots 2, 4
             ' and 5.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -55,6 +55,7 @@ Public Class CTrack
                         ' Only None, Add and Update items are written. Each takes the next free
                         ' slot in order, so the k-th qualifying item lands in intTargetIndexes(k).
                         Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                            If intSourceIndex >= intTargetCount Then Exit For
                             ConvertItem(sourceItem, .Item(intTargetIndexes(intSourceIndex)))
                             intSourceIndex += 1
                         Case Else

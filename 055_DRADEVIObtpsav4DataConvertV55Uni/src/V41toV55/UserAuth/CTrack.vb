@@ -46,9 +46,9 @@ Public Class CTrack
 
         With destList
 
-            ' Slots are filled only when intStartIndex is below Count - 1; otherwise no entry is
+            ' Slots are filled only when intStartIndex is at or below Count - 1; otherwise no entry is
             ' converted and 0 is returned.
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
 
                 ' 更新対象のインデックス番号を覚えておく
                 For i = intStartIndex To .Count - 1
@@ -79,6 +79,7 @@ Public Class CTrack
                                 DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                 DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
 
+                                If intSourceIndex >= intMoveIndex Then Exit For
                                 Call CTrack.ConvertItem(sourceTrackInfo, destList.Item(intMoveCount(intSourceIndex)))
                                 intSourceIndex = intSourceIndex + 1
 

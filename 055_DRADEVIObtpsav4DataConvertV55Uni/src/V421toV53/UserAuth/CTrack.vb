@@ -22,8 +22,8 @@ Namespace V421toV53.UserAuth
 
         ''' <summary>
         ''' Overwrites existing destList entries in place and returns how many were updated. Nothing
-        ''' happens, and 0 is returned, unless intStartIndex is below Count - 1. For example, with
-        ''' Count 5 the start index must be 3 or less.
+        ''' happens, and 0 is returned, unless intStartIndex is at or below Count - 1. For example,
+        ''' with Count 5 the start index must be 4 or less.
         ''' </summary>
         Public Shared Function MoveCollection(sourceList As DataObjectV421.Device.UserAuth.CTrackInfoCollection, ByRef destList As DataObjectV53.Device.UserAuth.CTrackInfoCollection, intStartIndex As Integer, IsMonochrome As Boolean) As Integer
             Dim intIndex As Integer
@@ -35,7 +35,7 @@ Namespace V421toV53.UserAuth
             With destList
                 ' Only destination entries flagged Add or Modify from intStartIndex onward are
                 ' targets. Their positions are collected in list order.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intIndex = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
                             Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -53,6 +53,7 @@ Namespace V421toV53.UserAuth
                                 Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The return value is not needed here, because ConvertItem
                                     ' fills the passed entry itself.
+                                    If intModifyIndex >= iListFlagCount Then Exit For
                                     ConvertItem(item, .Item(intIndexList(intModifyIndex)), IsMonochrome)
                                     intModifyIndex += 1
                             End Select

@@ -55,13 +55,13 @@ Public Class CTrack
         '戻り値初期化
         MoveCollection = 0
 
-        ' Work runs only when intStartIndex is below destList.Count - 1. Otherwise nothing changes
+        ' Work runs only when intStartIndex is at or below destList.Count - 1. Otherwise nothing changes
         ' and 0 is returned. Items are filled in place, so this method never replaces the
         ' collection reference even though it is ByRef.
         With destList
 
             '開始位置段＞現在のコレクション件数の場合は処理終了
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
 
                 '移送先[変更]位置を取得する
                 For i = intStartIndex To .Count - 1
@@ -94,11 +94,10 @@ Public Class CTrack
                                  DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 'トラック情報変換実行
+                                If MoveCollection >= idx Then Exit For
                                 ConvertItem(source, .Item(intArr(MoveCollection)), IsMonochrome)
-                                ' The return value is also the slot cursor. If qualifying sources
-                                ' outnumber the collected slots, the next intArr read throws
-                                ' IndexOutOfRangeException, and the earlier slots have already
-                                ' been overwritten by then.
+                                ' The return value is also the slot cursor. Qualifying sources
+                                ' beyond the collected slots are left out.
                                 MoveCollection += 1
 
                         End Select

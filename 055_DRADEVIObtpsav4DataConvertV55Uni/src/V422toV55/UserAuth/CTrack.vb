@@ -32,7 +32,7 @@ Namespace V422toV55.UserAuth
             Dim intDestCount As Integer = 0
             With destList
 
-                If intStartIndex >= .Count - 1 Then
+                If intStartIndex > .Count - 1 Then
                     Return intDestCount
                 End If
 
@@ -53,12 +53,13 @@ Namespace V422toV55.UserAuth
 
 
                 ' Pairs source entries by position: the n-th source entry flagged None, REMOVE or
-                ' FORCE_REMOVE goes into the n-th collected slot. There must be no more such
-                ' source entries than collected slots, or intEditList is indexed past its end.
+                ' FORCE_REMOVE goes into the n-th collected slot. Such source entries beyond the
+                ' collected slots are left out.
                 For Each trackInfoV3_2_2 As DataObjectV422.Device.UserAuth.CTrackInfo In sourceList
                     Select Case trackInfoV3_2_2.EditFlag
                         Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
                             'None:消気用 Remove:PS用
+                            If intDestCount >= intCount Then Exit For
                             ConvertItem(trackInfoV3_2_2, .Item(intEditList(intDestCount)), IsMonochrome)
                             intDestCount += 1
                     End Select

@@ -34,7 +34,7 @@ Namespace V42toV53.UserAuth
             Dim inti As Integer
 
             With destList
-                If intStartIndex >= .Count - 1 Then
+                If intStartIndex > .Count - 1 Then
                     Return 0
                 End If
 
@@ -63,6 +63,7 @@ Namespace V42toV53.UserAuth
                         DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' Source items are paired with targets by their position in each list,
                             ' not by TrackID.
+                            If intTargetCount >= intCount Then Exit For
                             ConvertItem(o, .Item(intTargetIndexes(intTargetCount)), IsMonochrome)
                             intTargetCount = intTargetCount + 1
                     End Select

@@ -37,10 +37,10 @@ Namespace V50toV53.UserAuth
             Dim intDestIndex As Integer = 0
             Dim data As DataObjectV50.Device.UserAuth.CTrackInfo
             With destList
-                ' Nothing is collected or overwritten when the start index is not before the last
+                ' Nothing is collected or overwritten when the start index is past the last
                 ' item. In that case the function returns 0 and the destination list is left
                 ' unchanged.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             '// 変更と新規
@@ -60,8 +60,9 @@ Namespace V50toV53.UserAuth
                                 Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The pairing is positional: the nth qualifying source entry
                                     ' overwrites the nth collected Add or Modify destination
-                                    ' entry. The source must hold no more Blank, Add or Modify
-                                    ' entries than were collected above.
+                                    ' entry. Blank, Add or Modify entries beyond those collected above
+                                    ' are left out.
+                                    If intDestIndex >= intEditIndexCount Then Exit For
                                     ConvertItem(data, .Item(intEditIndex(intDestIndex)), IsMonochrome)
                                     intDestIndex += 1
                             End Select

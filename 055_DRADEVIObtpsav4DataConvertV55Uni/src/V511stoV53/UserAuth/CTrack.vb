@@ -49,9 +49,9 @@ Namespace V511stoV53.UserAuth
 			SourceIndex = 0 ' set default source index
 			DestCount = 0
 			With destList
-				' The loop only runs when intStartIndex is below the last index of destList;
+				' The loop only runs when intStartIndex is at or below the last index of destList;
 				' otherwise nothing is converted and 0 is returned.
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					' Collect, in order, the destination slots flagged ADD_ or MODIFIED_; other
 					' slots are skipped and keep their data.
 					For i = intStartIndex To .Count - 1
@@ -79,6 +79,7 @@ Namespace V511stoV53.UserAuth
 									' Each source item flagged ADD_, MODIFIED_ or DELETE_
 									' overwrites the next collected slot in turn; e.g. slots 2 and
 									' 5 receive the first and second such items.
+									If SourceCount >= SourceIndex Then Exit For
 									CTrack.ConvertItem(SourceItem, destList(DestIndexs(SourceCount)), IsMonochrome)
 									SourceCount = SourceCount + 1
 

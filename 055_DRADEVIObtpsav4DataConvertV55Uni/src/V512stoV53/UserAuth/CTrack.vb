@@ -31,9 +31,9 @@ Namespace V512stoV53.UserAuth
             Dim item As DataObjectV512s.Device.UserAuth.CTrackInfo
 
             With destList
-                ' The scan runs only when intStartIndex is below .Count - 1. Otherwise nothing is
+                ' The scan runs only when intStartIndex is at or below .Count - 1. Otherwise nothing is
                 ' written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
 
                         Select Case .Item(i).EditFlag
@@ -62,6 +62,7 @@ Namespace V512stoV53.UserAuth
                                     ' destination item at or after intStartIndex. Source items
                                     ' with any other flag neither take a slot nor advance the
                                     ' count.
+                                    If intListIndex >= intEditFlagListIndex Then Exit For
                                     ConvertItem(item, .Item(intEditFlagList(intListIndex)), IsMonochrome)
                                     intListIndex += 1
                             End Select

@@ -59,10 +59,10 @@ Public Class CTrack
         objDestList = destList
         intDestCnt = 0
         With objDestList
-            ' Slots are collected only when intStartIndex is below the last index. With a start at
-            ' the last item or beyond, or an empty destList, nothing is converted and 0 is
+            ' Slots are collected only when intStartIndex is at or below the last index. With a start
+            ' beyond the last item, or an empty destList, nothing is converted and 0 is
             ' returned.
-            If CInt(intStartIndex) < .Count - 1 Then
+            If CInt(intStartIndex) <= .Count - 1 Then
                 'コレクション内のindex位置を確定
                 For i = intStartIndex To .Count - 1
                     ' Only existing Add or Update items from intStartIndex onward can receive
@@ -89,9 +89,9 @@ Public Class CTrack
                                 , MD.Device.Common.CEnumDefine.EEditFlag.Appended _
                                 , MD.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The n-th source item with flag All, Add or Update is written
-                                ' into the n-th Add/Update slot of destList, in order. If the
-                                ' source has more such items than there are slots,
-                                ' aryDestIndex(intSourceCnt) raises IndexOutOfRangeException.
+                                ' into the n-th Add/Update slot of destList, in order. Such
+                                ' source items beyond the slots are left out.
+                                If intSourceCnt >= intDestCnt Then Exit For
                                 ConvertItem(objTrack, .Item(aryDestIndex(intSourceCnt)), IsMonochrome)
                                 intSourceCnt += 1
 

@@ -35,8 +35,8 @@ Public Class CTrack
 
         Dim sourceItem As bt.psa.v4.DataObjectV521.Device.UserAuth.CTrackInfo
         With destList
-            ' When intStartIndex is not below Count - 1, nothing is converted and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            ' When intStartIndex is past Count - 1, nothing is converted and 0 is returned.
+            If intStartIndex <= .Count - 1 Then
                 ' Collects the indexes of destination items flagged Add or Update. These are the
                 ' slots that edited source items are written into, in order.
                 For index = intStartIndex To .Count - 1
@@ -54,9 +54,8 @@ Public Class CTrack
                     ' 追加対象のレコードとなる場合
                     For Each sourceItem In sourceList
                         ' Source items flagged Add, Update or Delete each take the next collected
-                        ' slot. Default items are skipped and use no slot. If there are more
-                        ' edited source items than slots, addRecordList(count) is out of range and
-                        ' throws.
+                        ' slot. Default items are skipped and use no slot. Edited source items
+                        ' beyond the slots are left out.
                         Select Case sourceItem.EditFlag
                             Case bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -64,6 +63,7 @@ Public Class CTrack
 
                                 ' The return value is ignored because the destination item is
                                 ' changed in place.
+                                If count >= addCount Then Exit For
                                 CTrack.ConvertItem(sourceItem, .Item(addRecordList(count)), IsMonochrome)
                                 count = count + 1
                             Case bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered

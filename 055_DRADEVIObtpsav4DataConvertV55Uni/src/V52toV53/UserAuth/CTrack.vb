@@ -35,9 +35,9 @@ Namespace V52toV53.UserAuth
             Dim MovedCount As Integer = 0
 
             With destList
-                ' Nothing is moved and 0 is returned when intStartIndex is at or past the last
-                ' index. This includes a destList with one item or none.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last
+                ' index. This includes an empty destList.
+                If intStartIndex <= (.Count - 1) Then
                     For i = intStartIndex To .Count - 1
                         ' Only slots flagged Add or Update, from intStartIndex onward, may receive
                         ' source data. They are collected in list order.
@@ -56,10 +56,9 @@ Namespace V52toV53.UserAuth
                                 Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Each source entry flagged None, Execute or Delete overwrites
                                     ' the next collected slot, in order. Source entries flagged
-                                    ' Add or Update are skipped and use no slot. If more source
-                                    ' entries qualify than there are slots, indexList is indexed
-                                    ' past its end and throws IndexOutOfRangeException, so callers
-                                    ' must keep that count within the slot count.
+                                    ' Add or Update are skipped and use no slot. Source entries
+                                    ' beyond the slots are left out.
+                                    If MovedCount >= index Then Exit For
                                     ConvertItem(sourceItem, .Item(indexList(MovedCount)), IsMonochrome)
                                     MovedCount += 1
                             End Select

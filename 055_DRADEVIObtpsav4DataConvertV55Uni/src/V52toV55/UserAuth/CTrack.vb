@@ -38,9 +38,9 @@ Public Class CTrack
 
         '1. create EditFlag index array
         With destList
-            ' Scanning only runs when intStartIndex is below the last index of destList. Otherwise
+            ' Scanning only runs when intStartIndex is at or below the last index of destList. Otherwise
             ' nothing is written and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     ' Only entries marked DEL or UPD become slots for reuse. Every other entry in
                     ' destList is left untouched.
@@ -66,9 +66,10 @@ Public Class CTrack
 
                                 ' Source items and slots are paired in list order. For example,
                                 ' with slots at 3 and 7, the first flagged source item fills entry
-                                ' 3 and the second fills entry 7. There must be a slot for every
-                                ' flagged source item. The slot object is changed in place, so the
+                                ' 3 and the second fills entry 7. Flagged source items beyond the slots
+                                ' are left out. The slot object is changed in place, so the
                                 ' return value is not needed.
+                                If intConvertCnt >= intEditFlagIndexCnt Then Exit For
                                 ConvertItem(sourceItem, .Item(EditFlagIndex(intConvertCnt)), IsMonochrome)
 
                                 intConvertCnt = intConvertCnt + 1

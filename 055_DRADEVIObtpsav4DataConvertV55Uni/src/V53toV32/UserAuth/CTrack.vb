@@ -39,9 +39,9 @@ Namespace V53toV32.UserAuth
             Dim intDestEditCount As Integer = 0
             Dim intSourceModIndex As Integer = 0
             With destList
-                ' Returns 0 with no changes when intStartIndex is at or past the last index of
+                ' Returns 0 with no changes when intStartIndex is past the last index of
                 ' destList.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case V32Common.CEnumDefine.EEditFlag.Modified _
@@ -64,6 +64,7 @@ Namespace V53toV32.UserAuth
                                 Case V53Common.CEnumDefine.EEditFlag.Appended, V53Common.CEnumDefine.EEditFlag.Modified, V53Common.CEnumDefine.EEditFlag.Deleted
                                     ' Converts into the existing destination object, so that
                                     ' slot's entry is updated in place rather than replaced.
+                                    If intSourceModIndex >= intDestEditCount Then Exit For
                                     ConvertItem(Item, .Item(intDestEditIndex(intSourceModIndex)))
 
                                     intSourceModIndex += 1

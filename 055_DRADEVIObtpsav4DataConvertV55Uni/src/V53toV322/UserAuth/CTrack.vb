@@ -36,7 +36,7 @@ Namespace V53toV322.UserAuth
 
             With destList
                 'Destの追加開始INDEXを算出
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Records the positions of Insert and Update items from intStartIndex onward.
                     ' These positions become the slots that are overwritten in place.
                     For idx = intStartIndex To .Count - 1
@@ -59,6 +59,7 @@ Namespace V53toV322.UserAuth
                                 Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' The converted values go into the existing destination
                                     ' object. The collection itself is never added to here.
+                                    If destIdx >= intAddCount Then Exit For
                                     ConvertItem(source, .Item(intAddNumbers(0 + destIdx)))
                                     destIdx = destIdx + 1
                             End Select

@@ -47,7 +47,7 @@ Namespace V53toV34.UserAuth
             Dim intIndex As Integer = 0
             Dim item As V53Auth.CTrackInfo
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For dest = intStartIndex To destList.Count - 1
                         ' Only slots marked add or modify are collected as targets. Their
                         ' positions are kept in list order.
@@ -71,9 +71,9 @@ Namespace V53toV34.UserAuth
                                         V53Common.CEnumDefine.EEditFlag.Modified
                                     ' Each source item flagged none, add or modify takes the next
                                     ' marked slot, in order. Other source flags are skipped and
-                                    ' use no slot. The source must not hold more such items than
-                                    ' there are marked slots, or arrIndex(intIndex) is out of
-                                    ' range.
+                                    ' use no slot. Such items beyond the marked slots are left
+                                    ' out.
+                                    If intIndex >= intCopyCnt Then Exit For
                                     ConvertItem(item, .Item(arrIndex(intIndex)))
                                     intIndex += 1
                             End Select

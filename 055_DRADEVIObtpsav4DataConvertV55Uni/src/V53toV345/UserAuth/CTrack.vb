@@ -55,9 +55,9 @@ Public Class CTrack
         Dim intDestIdx As Integer = 0
 
         With destList
-            ' Nothing is searched unless at least two entries lie at or after intStartIndex;
+            ' Nothing is searched unless at least one entry lies at or after intStartIndex;
             ' otherwise no entry is updated and 0 is returned.
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
                 'search
                 For i = intStartIndex To destList.Count - 1
                     ' Changed and Deleted have empty bodies, so they fall out of the Select and
@@ -84,12 +84,12 @@ Public Class CTrack
                         Select Case sourceTemp.EditFlag
                             ' Pairing is purely positional: the n-th source item with None,
                             ' Changed or Deleted overwrites the n-th collected dest entry. A
-                            ' qualifying item beyond the collected count would index past the
-                            ' array.
+                            ' qualifying item beyond the collected count is left out.
                             Case EEditFlagV53.Registered, _
                                  EEditFlagV53.Modified, _
                                  EEditFlagV53.Deleted
 
+                                If intDestIdx >= intUbound Then Exit For
                                 CTrack.ConvertItem(sourceTemp, destList(intIndexArray(intDestIdx)))
 
                                 intDestIdx += 1

@@ -49,9 +49,9 @@ Public Class CTrack
 
         With destList
 
-            ' When intStartIndex is the last index or beyond, nothing is scanned or overwritten
+            ' When intStartIndex is beyond the last index, nothing is scanned or overwritten
             ' and 0 is returned.
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
 
                 For i = intStartIndex To (.Count - 1)
                     Select Case .Item(i).EditFlag
@@ -66,13 +66,14 @@ Public Class CTrack
 
                 If j > 0 Then
                     ' The k-th source item flagged None, Update or Insert overwrites the k-th
-                    ' flagged destination item. The number of such source items must not exceed j,
-                    ' the size of arrEFagIndex.
+                    ' flagged destination item. Such source items beyond j, the size of
+                    ' arrEFagIndex, are left out.
                     For Each objAdminItem As DataObjectV53.Device.UserAuth.CTrackInfo In sourceList
                         Select Case objAdminItem.EditFlag
                             Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                                If k >= j Then Exit For
                                 ConvertItem(objAdminItem, .Item(arrEFagIndex(k)))
                                 k = k + 1
                             Case Else

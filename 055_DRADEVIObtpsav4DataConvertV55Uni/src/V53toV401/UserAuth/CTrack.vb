@@ -63,8 +63,8 @@ Namespace V53toV401.UserAuth
 
 			With destList
 
-				' If Last Index is larger than Start Index
-				If intStartIndex < .Count - 1 Then
+				' If Last Index is larger than or equal to Start Index
+				If intStartIndex <= .Count - 1 Then
 					' Create add index array
 					For idx = intStartIndex To .Count - 1
 						' If EditFlag is not Add or Update, skip this item
@@ -91,13 +91,13 @@ Namespace V53toV401.UserAuth
 							' Depend on EditFlag
 							Select Case sourceItem.EditFlag
 								' Each source item flagged Nothing, View or Delete overwrites the
-								' next candidate in order. There must be at least as many
-								' candidates as such source items, or intDestIdx is indexed past
-								' its end. Example: flags from index 2 are Add, View, Update, Add,
-								' giving candidates {2,4,5}. Source flags View, Add, Delete then
-								' write into 2 and 4, and the function returns 2.
+								' next candidate in order. Such source items beyond the
+								' candidates are left out. Example: flags from index 2 are Add,
+								' View, Update, Add, giving candidates {2,4,5}. Source flags View,
+								' Add, Delete then write into 2 and 4, and the function returns 2.
 								Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
 									' Convert item into the existing V4.01 object
+									If intReplyIdx >= intAddCount Then Exit For
 									ConvertItem(sourceItem, .Item(intDestIdx(intReplyIdx)))
 									' Increase count
 									intReplyIdx = intReplyIdx + 1

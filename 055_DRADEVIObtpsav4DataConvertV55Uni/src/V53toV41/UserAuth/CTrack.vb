@@ -52,7 +52,7 @@ Public Class CTrack
         Dim intTargetCount As Integer = 0       'コピー対象データの件数保持変数
 
         '始点となるindexがコレクションの最後尾でなければ
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex <= destList.Count - 1 Then
             '配列にこれから設定を反映させる項目のdestListが持つindexを代入する
             '配列の要素数をコピー対象のデータ数だけ確保する
             For i = intStartIndex To destList.Count - 1
@@ -77,16 +77,17 @@ Public Class CTrack
                             ' The k-th qualifying source item overwrites the k-th collected slot.
                             ' For example, with dest flags [Add, Delete, Update] from the start,
                             ' aryIndex is {start, start+2} and the first two NORMAL/Update/Add
-                            ' source items go there. The number of qualifying source items must
-                            ' not exceed intItemCount, the size of aryIndex.
+                            ' source items go there. Qualifying source items beyond intItemCount,
+                            ' the size of aryIndex, are left out.
+                            If intTargetCount >= intItemCount Then Exit For
                             ConvertItem(sourceItem, destList.Item(aryIndex(intTargetCount)))
                             intTargetCount += 1
                     End Select
                 Next
             End If
         End If
-        ' This is the number of dest items overwritten. It is 0 when intStartIndex is the last
-        ' index or beyond, or when no Add/Update slot exists.
+        ' This is the number of dest items overwritten. It is 0 when intStartIndex is past the last
+        ' index, or when no Add/Update slot exists.
         Return intTargetCount
     End Function
     ''' <summary>

@@ -33,9 +33,9 @@ Namespace V53toV42.UserAuth
             Dim sourceTrack As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.CTrackInfo
 
             With destList
-                ' Returns 0 without converting anything when the start index is the last index or
-                ' beyond.
-                If (intStartIndex >= .Count - 1) Then
+                ' Returns 0 without converting anything when the start index is past the last
+                ' index.
+                If (intStartIndex > .Count - 1) Then
                     Return 0
                 End If
 
@@ -67,6 +67,7 @@ Namespace V53toV42.UserAuth
                     For Each sourceTrack In sourceList
                         Select Case (sourceTrack.EditFlag)
                             Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If move_cnt >= arr_cnt Then Exit For
                                 ConvertItem(sourceTrack, .Item(arr_index(move_cnt)))
                                 move_cnt = move_cnt + 1
                             Case Else

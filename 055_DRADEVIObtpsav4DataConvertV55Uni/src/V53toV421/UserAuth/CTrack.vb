@@ -34,9 +34,9 @@ Public Class CTrack
         Dim intItemCounter As Integer = 0
 
         With destList
-            ' Nothing is updated unless intStartIndex is below .Count - 1. For example, with Count
-            ' 5, start 3 updates but start 4 does not.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is updated unless intStartIndex is at or below .Count - 1. For example, with Count
+            ' 5, start 4 updates but start 5 does not.
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case (.Item(i).EditFlag)
                         Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
@@ -57,8 +57,9 @@ Public Class CTrack
                             Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The n-th source item with flag Update, None or Put overwrites
                                 ' the n-th collected dest index. Source items with any other flag
-                                ' are skipped and use up no index. Such source items must not
-                                ' outnumber the collected indexes.
+                                ' are skipped and use up no index. Such source items beyond the
+                                ' collected indexes are left out.
+                                If intItemCounter >= intAddtionalCount Then Exit For
                                 CTrack.ConvertItem(sourceItem, .Item(arrUpdatableIndexes(intItemCounter)))
                                 intItemCounter += 1
                         End Select

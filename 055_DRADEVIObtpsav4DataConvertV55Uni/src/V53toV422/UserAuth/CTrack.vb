@@ -44,7 +44,7 @@ Namespace V53toV422.UserAuth
             '   ユーザー情報メインファイルからの変換
             With destList
                 '   ユーザー情報IDをキーとしてアイテムインデックスを取得する　
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Collect the indexes of destination items from intStartIndex on whose flag is
                     ' ADD_DATA or USABLE_DATA. These items are overwritten in place rather than
                     ' appended.
@@ -69,8 +69,9 @@ Namespace V53toV422.UserAuth
                                     ' Each qualifying source item fills the next collected slot in
                                     ' order. For example, with slots at indexes 3 and 5, the first
                                     ' qualifying source item goes to item 3 and the second to item
-                                    ' 5. The qualifying source items must not outnumber the
-                                    ' collected slots.
+                                    ' 5. Qualifying source items beyond the collected slots are left
+                                    ' out.
+                                    If sourceCollectionIndex >= intNewCreateItemCounter Then Exit For
                                     ConvertItem(sourceElem, .Item(arrNewCreateItemIndex(sourceCollectionIndex)))
                                     sourceCollectionIndex += 1
                                 Case Else
@@ -80,7 +81,7 @@ Namespace V53toV422.UserAuth
                 End If
             End With
 
-            ' Returns the number of source items written. It is 0 when intStartIndex is not below
+            ' Returns the number of source items written. It is 0 when intStartIndex is past
             ' the last index or when no slot was found.
             Return sourceCollectionIndex
         End Function

@@ -51,7 +51,7 @@ Namespace V53toV50.UserAuth
             Dim iCount As Integer = 0
 
             '要素数比較
-            If intStartIndex >= destList.Count - 1 Then Return 0
+            If intStartIndex > destList.Count - 1 Then Return 0
 
             '編集フラグ優先で再構築
             For idxDest = intStartIndex To destList.Count - 1
@@ -95,6 +95,7 @@ Namespace V53toV50.UserAuth
                                 ' The destination element is overwritten in place and keeps its
                                 ' position. Its TrackSetting is replaced with a new object, not
                                 ' merged.
+                                If iCount >= lngItemCount Then Exit For
                                 ConvertItem(srcItem, destList(m_arrDollarID(iCount)), oAppOption, IsMonochrome)
                                 iCount = iCount + 1
                         End Select

@@ -38,9 +38,9 @@ Public Class CTrack
         i = 0
         intWorkCount = 0
         With destList
-            ' Nothing is merged unless at least two destination items lie at or after
-            ' intStartIndex, so intStartIndex = Count - 1 returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is merged unless at least one destination item lies at or after
+            ' intStartIndex, so intStartIndex = Count returns 0.
+            If intStartIndex <= .Count - 1 Then
                 ' Records the positions of destination items flagged Add or Modify; only these
                 ' slots receive converted data.
                 For Index = intStartIndex To .Count - 1
@@ -54,13 +54,14 @@ Public Class CTrack
                 If i > 0 Then
                     ' Source items flagged None, Add or Modify fill the recorded slots in order;
                     ' for example, with slots 3 and 5 the first such item goes to 3 and the second
-                    ' to 5. Items with other flags are skipped and use no slot. There must be no
-                    ' more such items than slots, or intTargetIndex is read past its end.
+                    ' to 5. Items with other flags are skipped and use no slot. Such items beyond
+                    ' the slots are left out.
                     For Each oItem In sourceList
                         Select Case oItem.EditFlag
                             Case V53EnumDefine.EEditFlag.Registered, V53EnumDefine.EEditFlag.Appended, V53EnumDefine.EEditFlag.Modified
                                 ' The return value is not needed because the destination item is
                                 ' updated in place.
+                                If intWorkCount >= i Then Exit For
                                 CTrack.ConvertItem(oItem, .Item(intTargetIndex(intWorkCount)), oAppOption, IsMonochrome)
                                 intWorkCount = intWorkCount + 1
                             Case Else

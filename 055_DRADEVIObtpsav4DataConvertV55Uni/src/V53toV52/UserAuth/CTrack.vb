@@ -32,9 +32,9 @@ Namespace V53toV52.UserAuth
             Dim intCounter As Integer = 0
             Dim intCurrentIndex As Integer = 0
 
-            ' The start index must be below Count - 1. With one item or a start on the last item,
+            ' The start index must be at or below Count - 1. With no item or a start past the last item,
             ' nothing is done and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     ' Only deleted or update-only destination items are collected as slots. Every
                     ' other flag skips the item.
@@ -61,10 +61,11 @@ Namespace V53toV52.UserAuth
                             Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                     v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                     v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
-                                ' There must be no more matching source items than collected
-                                ' slots, or intIndex is read past its end. The slot's edit flag is
+                                ' Matching source items beyond the collected slots are left
+                                ' out. The slot's edit flag is
                                 ' replaced by the source's, so a deleted slot takes the source
                                 ' flag.
+                                If intCurrentIndex >= intCounter Then Exit For
                                 ConvertItem(srcItm, destList(intIndex(intCurrentIndex)), oAppOption, IsMonochrome)
                                 intCurrentIndex += 1
                         End Select

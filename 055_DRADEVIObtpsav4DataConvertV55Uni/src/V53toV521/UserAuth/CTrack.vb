@@ -30,9 +30,9 @@ Namespace V53toV521.UserAuth
 
             '変更された比較元のパラメータを変更された比較先へセットする
             With destList
-                ' When intStartIndex is at or past the last index of destList, nothing is matched
+                ' When intStartIndex is past the last index of destList, nothing is matched
                 ' and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
 
@@ -57,13 +57,13 @@ Namespace V53toV521.UserAuth
                             '比較元の編集フラグごと処理を分ける
                             Select Case oSourceItem.EditFlag
                                 ' Only these flags take a slot. Items with any other flag are
-                                ' skipped and do not move intSourceIndex. If there are more
-                                ' eligible source items than collected positions, intListNumber is
-                                ' indexed past its end and throws.
+                                ' skipped and do not move intSourceIndex. Eligible source items
+                                ' beyond the collected positions are left out.
                                 Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                      DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
 
+                                    If intSourceIndex >= intDestIndex Then Exit For
                                     ConvertItem(oSourceItem, .Item(intListNumber(intSourceIndex)), oAppOption, IsMonochrome)
 
                                     intSourceIndex += 1

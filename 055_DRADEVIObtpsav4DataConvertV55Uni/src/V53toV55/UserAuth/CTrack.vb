@@ -19,10 +19,10 @@ Public Class CTrack
 
         With destList
 
-            ' Nothing is done and 0 is returned unless intStartIndex is below Count - 1. Only
+            ' Nothing is done and 0 is returned unless intStartIndex is at or below Count - 1. Only
             ' slots from intStartIndex onward are scanned, and only Deleted or NotUse slots count
             ' as free.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 ' 使用を終了するアイテム数を設定する
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
@@ -49,9 +49,10 @@ Public Class CTrack
                             Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
-                                ' buf is indexed directly, so there must be no more qualifying
-                                ' sources than free slots. The converted data is written into the
+                                ' buf is indexed directly, so qualifying sources beyond the free
+                                ' slots are left out. The converted data is written into the
                                 ' existing slot object rather than a new one.
+                                If ControlCnt >= cnt Then Exit For
                                 ConvertItem(source, .Item(buf(ControlCnt)), IsMonochrome)
                                 ' 処理したユニット数をカウント
                                 ControlCnt += 1

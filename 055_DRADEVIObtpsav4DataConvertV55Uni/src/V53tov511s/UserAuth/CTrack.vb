@@ -33,10 +33,9 @@ Namespace V53tov511s.UserAuth
             Dim ii As Integer = 0
 
             With destList
-                ' Nothing is scanned and 0 is returned unless intStartIndex is before the last
-                ' index. If the start index is the last element or beyond it, that last element is
-                ' not considered.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is scanned and 0 is returned unless intStartIndex is at or before the last
+                ' index.
+                If intStartIndex <= .Count - 1 Then
                     '移し先の編集フラグを判断し、変換すべき要素を配列化する。
                     For index = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
@@ -58,15 +57,15 @@ Namespace V53tov511s.UserAuth
                             ' Source records flagged Add, Delete or Modified fill the recorded
                             ' slots one by one, in list order. For example, if the destination
                             ' flags from the start index are Modified, None, Delete, the first two
-                            ' such source records go to the first and third positions. If there
-                            ' are more such records than slots, copiedIndex is indexed past its
-                            ' end and an exception is raised.
+                            ' such source records go to the first and third positions. Such
+                            ' records beyond the slots are left out.
                             Select Case Track.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                 DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                 DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing destination object is updated in place, so its
                                     ' reference in destList stays the same.
+                                    If ii >= arraySize Then Exit For
                                     ConvertItem(Track, .Item(copiedIndex(ii)))
                                     ii = ii + 1
                             End Select

@@ -75,7 +75,7 @@ Public Class CTrack
 
         With destList
             ' 退避インデックスが０始まりでの要素数より少ないか確認
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
 
                 '---------------------------------------------------------------
                 ' 物理インデックス取得
@@ -131,6 +131,7 @@ Public Class CTrack
                             ' more than that many source items may carry these flags.
                             Case V53Common.CEnumDefine.EEditFlag.Appended, V53Common.CEnumDefine.EEditFlag.Modified, V53Common.CEnumDefine.EEditFlag.Registered
                                 '型変換
+                                If intAllCounter >= intAllCount Then Exit For
                                 ConvertItem( _
                                             sourceItem _
                                             , .Item(intIndex(intAllCounter)) _

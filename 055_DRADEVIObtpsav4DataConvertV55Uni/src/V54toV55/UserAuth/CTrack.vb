@@ -44,7 +44,7 @@ Namespace V54toV55.UserAuth
             With destList
                 ' Source items are written only into destination items from intStartIndex on whose
                 ' flag is Create or Edit, so the destination must already hold those target items.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     ' Collects the indexes of the writable slots in order. For example, with flags
                     ' Create, None, Edit from index 0, the list becomes {0, 2}.
                     For intIndex = intStartIndex To .Count - 1
@@ -70,6 +70,7 @@ Namespace V54toV55.UserAuth
 
                                     ' The existing destination item is overwritten in place, so
                                     ' its return value is not needed.
+                                    If intSourceIndex >= intDestIndexCount Then Exit For
                                     ConvertItem(destItem, .Item(intDestIndexList(intSourceIndex)), IsMonochrome)
 
                                     intSourceIndex += 1

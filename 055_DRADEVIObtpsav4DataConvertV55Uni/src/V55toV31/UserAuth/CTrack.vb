@@ -43,9 +43,9 @@ Public Class CTrack
         '返却値に引き渡される編集区分が"1追加"と"3更新"で
         'データ項目を引き渡すデータオブジェクト
         With destList
-            ' Nothing is moved unless intStartIndex is below the last index, so a start at or past
+            ' Nothing is moved unless intStartIndex is at or below the last index, so a start past
             ' the last entry returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     If destList(i).EditFlag = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
                             destList(i).EditFlag = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified Then
@@ -66,6 +66,7 @@ Public Class CTrack
                             wObj.EditFlag = v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
                                 wObj.EditFlag = v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified Then
 
+                            If intCounter >= intItemCount Then Exit For
                             ConvertItem(wObj, destList(arr(intCounter)))
                             intCounter += 1
                         End If

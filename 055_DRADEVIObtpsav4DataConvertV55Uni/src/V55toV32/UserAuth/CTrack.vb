@@ -48,9 +48,9 @@ Public Class CTrack
         '目的側の変更済み要素をチェック
         Dim sourceItem As V55.DataObjectV55.Device.UserAuth.CTrackInfo
         With destList
-            ' Only runs when intStartIndex is below the last index. Otherwise nothing is converted
+            ' Only runs when intStartIndex is at or below the last index. Otherwise nothing is converted
             ' and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For ix = intStartIndex To .Count - 1
                     Select Case .Item(ix).EditFlag
                         '------------------------
@@ -82,12 +82,15 @@ Public Class CTrack
                             '送信側の変更状態チェック
                             '-------------------------
                             Case V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                                If intChangeItemCounter >= intChangeItemIndexLength Then Exit For
                                 ConvertItem(sourceItem, .Item(intChangeItemIndexList(intChangeItemCounter)))
                                 intChangeItemCounter += 1
                             Case V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                                If intChangeItemCounter >= intChangeItemIndexLength Then Exit For
                                 ConvertItem(sourceItem, .Item(intChangeItemIndexList(intChangeItemCounter)))
                                 intChangeItemCounter += 1
                             Case V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If intChangeItemCounter >= intChangeItemIndexLength Then Exit For
                                 ConvertItem(sourceItem, .Item(intChangeItemIndexList(intChangeItemCounter)))
                                 intChangeItemCounter += 1
                             ' Source items with any other flag are skipped and take no destination

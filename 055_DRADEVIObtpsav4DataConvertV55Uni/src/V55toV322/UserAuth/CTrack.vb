@@ -40,9 +40,9 @@ Namespace V55toV322.UserAuth
             Dim intCnt As Integer = 0
             Dim recNo() As Integer = Nothing
             With destList
-                ' The strict comparison also skips the case where intStartIndex is the last index.
-                ' With 5 records, a start index of 4 gives 4 < 4, so nothing is merged.
-                If intStartIndex < .Count - 1 Then
+                ' A start index past the last index merges nothing. With 5 records, a start index
+                ' of 4 still merges the last record.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         'New追加の部分から末尾までのレコード位置を求める
                         Select Case .Item(i).EditFlag
@@ -65,6 +65,7 @@ Namespace V55toV322.UserAuth
                                 Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' ConvertItem fills the existing slot object in place, so its
                                     ' return value is not needed here.
+                                    If intID >= intCnt Then Exit For
                                     ConvertItem(item, .Item(recNo(intID)))
                                     intID += 1
                             End Select

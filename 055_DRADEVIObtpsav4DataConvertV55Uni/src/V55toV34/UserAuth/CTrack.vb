@@ -29,8 +29,8 @@ Namespace V55toV34.UserAuth
             intWaitIndex = 0
             intLength = 0
             destTrackListInfo = destList
-            ' When intStartIndex is not below Count - 1, no slot is filled and 0 is returned.
-            If intStartIndex < destTrackListInfo.Count - 1 Then
+            ' When intStartIndex is past Count - 1, no slot is filled and 0 is returned.
+            If intStartIndex <= destTrackListInfo.Count - 1 Then
                 ' Free slots are those flagged ModifyWithReference or Unchanged, recorded in index
                 ' order. For example, flags Unchanged, Add, Unchanged at indices 2, 3 and 4 give
                 ' arrWaitIndex = {2, 4}.
@@ -47,8 +47,7 @@ Namespace V55toV34.UserAuth
 
                 If intWaitIndex > 0 Then
                     ' Only Add, Modify and Delete sources are written, each into the next free
-                    ' slot in order. There must be no more of them than free slots, or indexing
-                    ' arrWaitIndex throws.
+                    ' slot in order. Those beyond the free slots are left out.
                     For Each srcTrackInfo In sourceList
                         '------ 転換処理 ------
                         Select Case srcTrackInfo.EditFlag
@@ -56,6 +55,7 @@ Namespace V55toV34.UserAuth
                                  , V55.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The slot object is filled in place, so the change shows in the
                                 ' caller's list without reassigning destList.
+                                If intLength >= intWaitIndex Then Exit For
                                 ConvertItem(srcTrackInfo, destTrackListInfo.Item(arrWaitIndex(intLength)))
                                 intLength += 1
                         End Select

@@ -20,7 +20,7 @@ Namespace V55toV345.UserAuth
         ''' Reuses existing destination slots instead of adding items. From intStartIndex on, slots
         ''' flagged UPDATE or CREATE are collected in order. Then each source item flagged NONE,
         ''' DELETE or LOCAL_DELETE is written into the next collected slot. Nothing happens unless
-        ''' intStartIndex is below Count - 1, and 0 is returned.
+        ''' intStartIndex is at or below Count - 1, and 0 is returned.
         ''' </summary>
         Shared Function MoveCollection(ByVal sourceList As DataObjectV55.Device.UserAuth.CTrackInfoCollection, _
                                        ByRef destList As DataObjectV345.Device.UserAuth.CTrackInfoCollection, _
@@ -34,7 +34,7 @@ Namespace V55toV345.UserAuth
 
             With destList
 
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
 
                     For intDestIndex = intStartIndex To .Count - 1
 
@@ -50,13 +50,14 @@ Namespace V55toV345.UserAuth
 
                     Next
 
-                    ' The number of matching source items must not exceed the number of collected
-                    ' slots, or arr(j) indexes past the end of the array.
+                    ' Matching source items beyond the collected slots are left
+                    ' out.
                     If i > 0 Then
 
                         For Each sourceInfo As DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourceInfo.EditFlag
                                 Case EEditFlag.Registered, EEditFlag.Deleted, EEditFlag.Deleted
+                                    If j >= i Then Exit For
                                     ConvertItem(sourceInfo, .Item(arr(j)))
                                     j += 1
                             End Select

@@ -37,9 +37,9 @@ Namespace V55toV40.UserAuth
             intAddIdx = 0
             Dim intCount As Integer = 0
             With destList
-                ' Returns 0 without converting anything when the start index is at or past the
-                ' last destination item. For example, with 5 items, a start index of 4 returns 0.
-                If intStartIndex >= .Count - 1 Then
+                ' Returns 0 without converting anything when the start index is past the
+                ' last destination item. For example, with 5 items, a start index of 5 returns 0.
+                If intStartIndex > .Count - 1 Then
                     Return intCount
                 End If
 
@@ -60,12 +60,13 @@ Namespace V55toV40.UserAuth
                 If intAddIdx > 0 Then
                     ' The nth source item flagged None, Add or Update is written into the nth
                     ' recorded slot. Source items with any other flag are skipped and use no slot,
-                    ' so there must be at least as many recorded slots as such source items.
+                    ' and such source items beyond the recorded slots are left out.
                     For Each sourceItem As SrcAuth.CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
                             Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified
                                 ' The converted item is written into the existing destination
                                 ' object, so the collection keeps its references.
+                                If intCount >= intAddIdx Then Exit For
                                 ConvertItem(sourceItem, .Item(intIndex(intCount)))
                                 intCount += 1
                         End Select

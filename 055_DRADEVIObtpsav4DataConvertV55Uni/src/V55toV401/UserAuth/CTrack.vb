@@ -60,7 +60,7 @@ Public Class CTrack
 		Dim sourceItem As DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CTrackInfo
 
 		'設定されている内容は上書き
-		If intStartIndex < destList.Count - 1 Then
+		If intStartIndex <= destList.Count - 1 Then
 			'更新対象のインデックスを全て抽出する
 			For sourceIndex = intStartIndex To destList.Count - 1
 				' Only entries from intStartIndex onward that are flagged Modify or Reference
@@ -88,6 +88,7 @@ Public Class CTrack
 								DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended,
 								DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
 							'変換・更新
+							If nextIndex >= updateIndex Then Exit For
 							ConvertItem(sourceItem, destList(updateIndexArray(nextIndex)))
 							'データ型情報へのポインタ差し戻し
 							nextIndex += 1

@@ -42,9 +42,9 @@ Namespace V55toV41.UserAuth
             Dim key As Integer = 0
 
             With destList
-                ' When intStartIndex is the last index or beyond, nothing is written and 0 is
+                ' When intStartIndex is beyond the last index, nothing is written and 0 is
                 ' returned.
-                If (intStartIndex < (.Count - 1)) Then
+                If (intStartIndex <= (.Count - 1)) Then
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
                             Case T1.Device.Common.CEnumDefine.EEditFlag.Appended, T1.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -63,9 +63,9 @@ Namespace V55toV41.UserAuth
                             Select Case sourceItem.EditFlag
                                 ' UpdateAll counts as an editable source item even though
                                 ' destination slots are chosen only by Add and Update. The source
-                                ' must not hold more such items than destCount, or
-                                ' destIndexes(key) runs past the end of the array.
+                                ' items beyond destCount are left out.
                                 Case T2.Device.Common.CEnumDefine.EEditFlag.Appended, T2.Device.Common.CEnumDefine.EEditFlag.Modified, T2.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If key >= destCount Then Exit For
                                     ConvertItem(sourceItem, .Item(destIndexes(key)))
                                     key += 1
                                 Case Else

@@ -34,9 +34,9 @@ Namespace V55toV42.UserAuth
 			i = 0
 			' 更新対象をカウントする
 			With destList
-				' Counting runs only when intStartIndex is below Count - 1. Otherwise i stays 0
+				' Counting runs only when intStartIndex is at or below Count - 1. Otherwise i stays 0
 				' and nothing in destList is updated.
-				If intStartIndex < (.Count - 1) Then
+				If intStartIndex <= (.Count - 1) Then
 					For intLoop = intStartIndex To .Count - 1
 						Select Case .Item(intLoop).EditFlag
 							Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -52,11 +52,12 @@ Namespace V55toV42.UserAuth
 				If i > 0 Then
 					intIndex = 0
 					' Pairs by order: the nth source item flagged Add, Change or AddChange is
-					' written into the nth collected destination index. If the source has more
-					' such items than were collected, intArr(intIndex) throws.
+					' written into the nth collected destination index. Such items beyond
+					' those collected are left out.
 					For Each vSourceItem In sourceList
 						Select Case vSourceItem.EditFlag
 							Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+								If intIndex >= i Then Exit For
 								CTrack.ConvertItem(vSourceItem, .Item(intArr(intIndex)))
 								intIndex = intIndex + 1
 							Case Else

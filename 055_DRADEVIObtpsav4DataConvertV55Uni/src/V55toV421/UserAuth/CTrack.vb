@@ -53,8 +53,8 @@ Namespace V55toV421.UserAuth
 			Dim index As Integer = 0
 
 			With destList
-				' A start index at or past the last slot leaves destList untouched and returns 0.
-				If intStartIndex < (.Count - 1) Then
+				' A start index past the last slot leaves destList untouched and returns 0.
+				If intStartIndex <= (.Count - 1) Then
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
 							Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -71,14 +71,14 @@ Namespace V55toV421.UserAuth
 					If count > 0 Then
 						Dim item As DataObjectV55.Device.UserAuth.CTrackInfo
 						' Matching source items fill the collected slots one by one, in source
-						' order. The number of matching items must not exceed the number of slots,
-						' or rint(index) is out of range.
+						' order. Matching items beyond the slots are left out.
 						For Each item In sourceList
 							Select Case item.EditFlag
 								Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
 									 DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, _
 									 DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
 
+									If index >= count Then Exit For
 									ConvertItem(item, .Item(rint(index)))
 									index += 1
 							End Select

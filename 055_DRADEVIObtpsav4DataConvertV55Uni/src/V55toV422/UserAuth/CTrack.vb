@@ -46,9 +46,9 @@ Namespace V55toV422.UserAuth
 
             Dim aryUpdateIndex() As Integer = Nothing
             With destList
-                ' Returns 0 and leaves destList untouched when intStartIndex is at or past its
+                ' Returns 0 and leaves destList untouched when intStartIndex is past its
                 ' last index.
-                If intStartIndex < destList.Count - 1 Then
+                If intStartIndex <= destList.Count - 1 Then
 
                     '----------------------------------------------------------------------
                     ' 更新対象がある場合、その添字を配列に格納
@@ -78,8 +78,9 @@ Namespace V55toV422.UserAuth
                                     ' Edited source items fill the collected slots strictly in
                                     ' order, whatever their position in either list. A source
                                     ' Delete also uses up a slot, while a destination Delete is
-                                    ' never a slot. There must be no more edited source items than
-                                    ' slots.
+                                    ' never a slot. Edited source items beyond the slots are left
+                                    ' out.
+                                    If iCopyCnt >= iDstUpdateCnt Then Exit For
                                     ConvertItem(source, destList(aryUpdateIndex(iCopyCnt)))
                                     iCopyCnt += 1
                             End Select

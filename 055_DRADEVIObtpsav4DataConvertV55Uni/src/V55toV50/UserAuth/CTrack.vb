@@ -29,9 +29,9 @@ Namespace V55toV50.UserAuth
             Dim moved As Integer = 0
             Dim item As v0.CTrackInfo
             With destList
-                ' Scanning runs only when the start index is before the last entry, so a start
-                ' index equal to the last index moves nothing.
-                If intStartIndex < .Count - 1 Then
+                ' Scanning runs only when the start index is at or before the last entry, so a start
+                ' index past the last index moves nothing.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             ' Only entries marked Delete or Empty count as free slots, collected
@@ -51,6 +51,7 @@ Namespace V55toV50.UserAuth
                                     ' Each kept item is written into the existing destination
                                     ' object at the next free slot, so the list itself keeps its
                                     ' size and order.
+                                    If moved >= slotCount Then Exit For
                                     ConvertItem(item, .Item(slotIndexes(moved)), oAppOption, IsMonochrome)
                                     moved += 1
                             End Select

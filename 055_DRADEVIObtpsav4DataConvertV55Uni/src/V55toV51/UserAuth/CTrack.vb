@@ -61,9 +61,9 @@ Public Class CTrack
         Dim intArray() As Integer = Nothing
 
         With destList
-            ' Nothing is copied and 0 is returned unless the start index is before the last
+            ' Nothing is copied and 0 is returned unless the start index is at or before the last
             ' destination item.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 'Get all item which EditFlag equal EEditFlag.Edit or EEditFlag.Delete.
                 For intIndex = intStartIndex To .Count - 1
                     Select Case .Item(intIndex).EditFlag
@@ -85,11 +85,12 @@ Public Class CTrack
                     ' with the collected destination indices. For example, destination flags
                     ' [None, Edit, Delete, Edit] give indices [1, 2, 3]. Source flags [Add,
                     ' Delete, Update] then overwrite destination items 1 and 2, and the function
-                    ' returns 2. The number of matching source items must not exceed the number of
-                    ' collected indices, or intArray is indexed past its end.
+                    ' returns 2. Matching source items beyond the collected indices are left
+                    ' out.
                     For Each sourceObj As SrcUA.CTrackInfo In sourceList
                         Select Case sourceObj.EditFlag
                             Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Modified
+                                If intDestTmp >= intCount Then Exit For
                                 ConvertItem(sourceObj, destList.Item(intArray(intDestTmp)), oAppOption, IsMonochrome)
                                 intDestTmp = intDestTmp + 1
                             Case Else

@@ -34,9 +34,9 @@ Namespace V55toV52.UserAuth
 			intUpdate = 0
 			Dim j As Integer = 0
 
-			' When intStartIndex is the last index or beyond, nothing is overwritten and 0 is
+			' When intStartIndex is beyond the last index, nothing is overwritten and 0 is
 			' returned.
-			If (intStartIndex < destList.Count - 1) Then
+			If (intStartIndex <= destList.Count - 1) Then
 				' update count calculate
 				For i = intStartIndex To destList.Count - 1
 					Select Case destList.Item(i).EditFlag
@@ -56,6 +56,7 @@ Namespace V55toV52.UserAuth
 							' next collected slot in turn. Source records with other flags take no
 							' slot.
 							Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Modified
+								If j >= intUpdate Then Exit For
 								CTrack.ConvertItem(sourceItem, destList(CInt(arrInd(j))), oAppOption, IsMonochrome)
 								j = j + 1
 						End Select

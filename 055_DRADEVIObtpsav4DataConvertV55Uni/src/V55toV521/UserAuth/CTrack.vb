@@ -52,9 +52,9 @@ Namespace V55toV521.UserAuth
 
             With destList
 
-                ' Nothing is written and 0 is returned unless intStartIndex is below the last
+                ' Nothing is written and 0 is returned unless intStartIndex is at or below the last
                 ' index of destList.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
 
                     ' Collects, in ascending order, the positions of destination records that may
                     ' be reused. Records with any other flag are left untouched.
@@ -91,6 +91,7 @@ Namespace V55toV521.UserAuth
 
                             ' Sources fill the collected slots in order. For example, slots at 3
                             ' and 7 receive the first and second qualifying sources.
+                            If loopIndex >= intCount Then Exit For
                             ConvertItem(source, destList.Item(arrIndex(loopIndex)), oAppOption, IsMonochrome)
 
                             loopIndex += 1

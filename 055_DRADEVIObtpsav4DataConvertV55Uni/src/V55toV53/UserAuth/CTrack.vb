@@ -31,9 +31,9 @@ Namespace V55toV53.UserAuth
             Dim intIndexList() As Integer = Nothing
 
             With destList
-                ' Nothing is collected or written unless intStartIndex is below the last index of
+                ' Nothing is collected or written unless intStartIndex is at or below the last index of
                 ' destList.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     ' Only entries flagged Modified or ModifiedAndBeteranCounterClear, from
                     ' intStartIndex on, can receive data. Their indices are kept in list order.
                     For i = intStartIndex To .Count - 1
@@ -62,6 +62,7 @@ Namespace V55toV53.UserAuth
                                 Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered _
                                     , DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended _
                                     , DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                    If intIndex >= intCount Then Exit For
                                     CTrack.ConvertItem(objSource, .Item(intIndexList(intIndex)), oAppOption, IsMonochrome)
                                     intIndex = intIndex + 1
                             End Select

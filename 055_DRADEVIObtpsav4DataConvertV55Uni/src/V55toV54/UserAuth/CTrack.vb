@@ -53,7 +53,7 @@ Namespace V55toV54.UserAuth
 
             '1.set accumulated list
             With destList
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     ' Only slots from intStartIndex onward that are marked AddOrChanged or
                     ' NoChanged may be overwritten. Other slots keep their values and positions.
                     For i = intStartIndex To (.Count - 1)
@@ -83,6 +83,7 @@ Namespace V55toV54.UserAuth
                                      DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' intReturnValue is both the count of moved entries and the
                                     ' position in the collected slot indexes.
+                                    If intReturnValue >= intEditedCount Then Exit For
                                     ConvertItem(clsPropaties, .Item(intEditedArray(intReturnValue)), oAppOption, IsMonochrome)
                                     intReturnValue += 1
                             End Select

@@ -35,9 +35,9 @@ Public Class CTrack
     Dim intCount As Integer = 0
 
     With destList
-      ' Nothing is moved and 0 is returned when the start index is at or past the last item, so a
-      ' start at the final index is also skipped.
-      If intStartIndex >= .Count - 1 Then
+      ' Nothing is moved and 0 is returned when the start index is past the last item; a
+      ' start at the final index still moves it.
+      If intStartIndex > .Count - 1 Then
         Return intCount
       End If
       ' Collects in order the positions from intStartIndex onward whose items are flagged ADD_NEW
@@ -68,6 +68,7 @@ Public Class CTrack
           Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
                DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, _
                DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+            If intCount >= intNum Then Exit For
             ConvertItem(info, .Item(arrayIndex(intCount)))
             intCount += 1
             Continue For

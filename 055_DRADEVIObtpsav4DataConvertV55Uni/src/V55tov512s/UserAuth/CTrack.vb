@@ -53,7 +53,7 @@ Public Class CTrack
         Dim counter As Integer = 0
 
         With destList
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
                 ' Example: from intStartIndex, flags [UPDATE, none, DELETE] give indexesToMove =
                 ' {intStartIndex, intStartIndex + 2}.
                 For intIndex = intStartIndex To .Count - 1
@@ -87,6 +87,7 @@ Public Class CTrack
                             Case SrcCommon.CEnumDefine.EEditFlag.Appended, _
                                  SrcCommon.CEnumDefine.EEditFlag.Modified, _
                                  SrcCommon.CEnumDefine.EEditFlag.Deleted
+                                If counter >= intCount Then Exit For
                                 Call ConvertItem(sourceItem, .Item(indexesToMove(counter)))
                                 counter = counter + 1
                             Case Else
