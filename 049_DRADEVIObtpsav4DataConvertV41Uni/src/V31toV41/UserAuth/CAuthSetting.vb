@@ -339,9 +339,8 @@ Namespace V31toV41.UserAuth
                 ' Index comes from the source entry as it stands, so slot numbers after slot 1
                 ' depend on the numbering in the saved data.
                 .Index = source.Index
-                ' Unlike ChengeBoolean, CBool throws on empty text, so an entry with an empty
-                ' Entry value stops the conversion.
-                .IsEntryInfo = CBool(source.Entry)
+                ' As with the other flags, ChengeBoolean turns an empty Entry value into False.
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
