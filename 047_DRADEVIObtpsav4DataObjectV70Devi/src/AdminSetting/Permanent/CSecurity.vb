@@ -410,16 +410,15 @@ Namespace AdminSetting.Permanent
         End Sub
 
         ''' <summary>
-        ''' Nested objects passed through their own Copy are independent of this instance. A nested
-        ''' object assigned directly stays shared between the original and the copy, so edits
-        ''' through one show in the other.
+        ''' Nested objects are passed through their own Copy, so the copy is independent of this
+        ''' instance.
         ''' </summary>
         Public Function Copy() As CSecurity
             Dim objResult As New CSecurity With {
                 .SecurityLevel = Me.SecurityLevel,
                 .HddPassword = Me.HddPassword,
                 .HddOverwriteErase = Me.HddOverwriteErase,
-                .HddOverwrite = Me.HddOverwrite,
+                .HddOverwrite = Me.HddOverwrite.Copy(),
                 .HddTemporaryOverwrite = Me.HddTemporaryOverwrite.Copy(),
                 .AdminSettingLevel = Me.AdminSettingLevel,
                 .PasswordAgreement = Me.PasswordAgreement,
