@@ -401,7 +401,7 @@ Namespace AdminSetting.Permanent
                 .SecurityLevel = Me.SecurityLevel
                 .HddPassword = Me.HddPassword
                 .HddOverwriteErase = Me.HddOverwriteErase
-                .HddOverwrite = Me.HddOverwrite
+                .HddOverwrite = Me.HddOverwrite.Copy
                 ' Throws NullReferenceException if this nested object is Nothing, and the same
                 ' applies to each of the other Copy calls below.
                 .HddTemporaryOverwrite = Me.HddTemporaryOverwrite.Copy
