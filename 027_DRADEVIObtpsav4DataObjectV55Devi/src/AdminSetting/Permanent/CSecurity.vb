@@ -376,7 +376,7 @@ Public Class CSecurity
             .SecurityLevel = Me.SecurityLevel
             .HddPassword = Me.HddPassword
             .HddOverwriteErase = Me.HddOverwriteErase
-            .HddOverwrite = Me.HddOverwrite
+            .HddOverwrite = Me.HddOverwrite.Copy
             .HddTemporaryOverwrite = Me.HddTemporaryOverwrite.Copy
             .AdminSettingLevel = Me.AdminSettingLevel
             .PasswordAgreement = Me.PasswordAgreement
