@@ -428,7 +428,7 @@ Namespace AdminSetting.Permanent
                 .SecurityLevel = Me.SecurityLevel
                 .HddPassword = Me.HddPassword
                 .HddOverwriteErase = Me.HddOverwriteErase
-                .HddOverwrite = Me.HddOverwrite
+                .HddOverwrite = Me.HddOverwrite.Copy()
                 ' Nested objects are copied through their own Copy, so later edits to the copy's
                 ' HddTemporaryOverwrite, InspectLog, HoldBoxJob and DeleteTouchAndPrint do not
                 ' reach this object. Each of these must be non-Nothing here, or Copy throws
