@@ -350,13 +350,11 @@ Public Class CSecurity
 #Region " Copy関数 "
     Public Function Copy() As CSecurity
         ' The object initializer runs after the constructor, so every listed property overwrites
-        ' the constructor default. HddOverwrite is assigned without .Copy, so the copy and the
-        ' source refer to the same instance, and changing one changes the other. The remaining
-        ' nested objects are copied.
+        ' the constructor default. The nested objects are copied.
         Return New CSecurity With {.SecurityLevel = Me.SecurityLevel, _
                                    .HddPassword = Me.HddPassword, _
                                    .HddOverwriteErase = Me.HddOverwriteErase, _
-                                   .HddOverwrite = Me.HddOverwrite, _
+                                   .HddOverwrite = Me.HddOverwrite.Copy, _
                                    .HddTemporaryOverwrite = Me.HddTemporaryOverwrite.Copy, _
                                    .AdminSettingLevel = Me.AdminSettingLevel, _
                                    .PasswordAgreement = Me.PasswordAgreement, _
