@@ -456,10 +456,10 @@ Namespace AdminSetting.Permanent
 		End Sub
 
 		''' <summary>
-		''' Returns a new object with every value taken from this one. HddTemporaryOverwrite,
-		''' InspectLog, HoldBoxJob and DeleteTouchAndPrint are copied through their own Copy
-		''' methods, so they must not be Nothing or a NullReferenceException is thrown. Strings are
-		''' immutable, so sharing them is harmless.
+		''' Returns a new object with every value taken from this one. HddOverwrite,
+		''' HddTemporaryOverwrite, InspectLog, HoldBoxJob and DeleteTouchAndPrint are copied
+		''' through their own Copy methods, so they must not be Nothing or a NullReferenceException
+		''' is thrown. Strings are immutable, so sharing them is harmless.
 		''' </summary>
 		Public Function Copy() As CSecurity
 			Dim obj As New CSecurity
@@ -468,7 +468,7 @@ Namespace AdminSetting.Permanent
 				.HddPassword = Me.HddPassword
 
 				.HddOverwriteErase = Me.HddOverwriteErase
-				.HddOverwrite = Me.HddOverwrite
+				.HddOverwrite = Me.HddOverwrite.Copy()
 				.HddTemporaryOverwrite = Me.HddTemporaryOverwrite.Copy()
 				.AdminSettingLevel = Me.AdminSettingLevel
 				.PasswordAgreement = Me.PasswordAgreement
