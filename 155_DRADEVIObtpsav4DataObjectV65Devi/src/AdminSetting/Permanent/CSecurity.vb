@@ -439,7 +439,7 @@ Namespace AdminSetting.Permanent
                 .SecurityLevel = Me.SecurityLevel
                 .HddPassword = Me.HddPassword
                 .HddOverwriteErase = Me.HddOverwriteErase
-                .HddOverwrite = Me.HddOverwrite
+                .HddOverwrite = Me.HddOverwrite.Copy
                 ' Nested members must not be Nothing, or the Copy calls throw
                 ' NullReferenceException.
                 .HddTemporaryOverwrite = Me.HddTemporaryOverwrite.Copy
