@@ -557,7 +557,7 @@ Namespace AdminSetting.Permanent
                 .SecurityLevel = Me.SecurityLevel
                 .HddPassword = Me.HddPassword
                 .HddOverwriteErase = Me.HddOverwriteErase
-                .HddOverwrite = Me.HddOverwrite
+                .HddOverwrite = Me.HddOverwrite.Copy
                 .HddTemporaryOverwrite = Me.HddTemporaryOverwrite.Copy
                 .AdminSettingLevel = Me.AdminSettingLevel
                 .PasswordAgreement = Me.PasswordAgreement
