@@ -583,7 +583,7 @@ Namespace AdminSetting.Permanent
 			objNew.SecurityLevel = Me.SecurityLevel
 			objNew.HddPassword = Me.HddPassword
 			objNew.HddOverwriteErase = Me.HddOverwriteErase
-			objNew.HddOverwrite = Me.HddOverwrite
+			objNew.HddOverwrite = Me.HddOverwrite.Copy()
 			objNew.HddTemporaryOverwrite = Me.HddTemporaryOverwrite.Copy()
 			objNew.AdminSettingLevel = Me.AdminSettingLevel
 			objNew.PasswordAgreement = Me.PasswordAgreement
