@@ -55,7 +55,7 @@ Public Class CUser
         With destList
 
             '' 上書きできる対象のContextのIndexを探す
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
 
                 ' Scans from intStartIndex to the end of destList, so entries before intStartIndex
                 ' are never touched.
@@ -83,6 +83,7 @@ Public Class CUser
                         ' qualifying entries.
                         Select Case itm.EditFlag
                             Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If intCnt >= lngRegCnt Then Exit For
                                 ConvertItem(itm, .Item(strOverwriteList(intCnt)))
                                 intCnt += 1
                         End Select

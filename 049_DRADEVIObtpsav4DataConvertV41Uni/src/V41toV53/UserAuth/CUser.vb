@@ -44,9 +44,9 @@ Namespace V41toV53.UserAuth
 			Dim arEditDestItem() As Integer = Nothing
 
 			With destList
-				' Nothing is converted unless destList has entries after intStartIndex; otherwise
-				' 0 is returned and destList is left as it is.
-				If intStartIndex < .Count - 1 Then
+				' Nothing is converted unless intStartIndex is within destList; otherwise 0 is
+				' returned and destList is left as it is.
+				If intStartIndex <= .Count - 1 Then
 					' Collects, in list order, the positions of destination entries flagged Insert
 					' or Modify. These are the only entries this method overwrites.
 					For i As Integer = intStartIndex To .Count - 1
@@ -66,13 +66,15 @@ Namespace V41toV53.UserAuth
 						' Edited source entries, including deleted ones, are paired by position
 						' with the collected destination slots. The first edited source entry goes
 						' to the first Insert/Modify slot, and so on. Both lists must list their
-						' edited entries in the same order.
+						' edited entries in the same order. Edited entries past the last slot are
+						' left out.
 						For Each sourceItem In sourceList
 							Select Case sourceItem.EditFlag
 								Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted, _
 										DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, _
 										DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
 
+									If intDestIndex >= intEditItemCount Then Exit For
 									destItem = .Item(arEditDestItem(intDestIndex))
 									' The result can be ignored because destItem is changed in
 									' place.
