@@ -1,6 +1,7 @@
 Imports V20 = DRADEVIO.bt.psa.v2.DataObject.Device
 Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device
 Imports V30 = DRADEVIO.bt.psa.v3.DataObjectV30.Device
+Imports V322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device
 Imports V34 = DRADEVIO.bt.psa.v4.DataObjectV34.Device
 Imports V40 = DRADEVIO.bt.psa.v4.DataObjectV40.Device
 Imports V41 = DRADEVIO.bt.psa.v4.DataObjectV41.Device
@@ -44,6 +45,21 @@ Public Class V41ConvertTests
         Assert.Equal("alice", user.AuthUserSetting.UserName)
         Dim track As V41.UserAuth.CTrackInfo = V20toV41.UserAuth.CTrack.ConvertItem(source.Authentication.TrackCollection(0), Nothing)
         Assert.Equal("Accounting", track.TrackSetting.TrackName)
+    End Sub
+
+    <Fact>
+    Public Sub AnEditedUserIsWrittenOverTheLastEntryWhenTheStartPointsAtIt()
+        Dim v41Data As V41.CDeviceData = V20toV41.CConvertDevice.DataDataToV41(V23ConvertTests.NewV20Data())
+        Dim source As V322.UserAuth.CUserInfoCollection = V41toV322.CConvertDevice.DataDataToV322(v41Data).Authentication.UserCollection
+        Dim dest As V41.UserAuth.CUserInfoCollection = v41Data.Authentication.UserCollection
+        dest(1).EditFlag = V41.Common.CEnumDefine.EEditFlag.Appended
+        dest(1).AuthUserSetting.UserName = "old"
+        ' Both source users are edited, but the last entry is the one slot: the second is left out.
+        source(0).EditFlag = V322.Common.CEnumDefine.EEditFlag.Modified
+        source(1).EditFlag = V322.Common.CEnumDefine.EEditFlag.Appended
+
+        Assert.Equal(1, V322toV41.UserAuth.CUser.MoveCollection(source, dest, 1))
+        Assert.Equal("alice", dest(1).AuthUserSetting.UserName)
     End Sub
 
 End Class
