@@ -115,11 +115,11 @@ Public Class KMShareProxy
         Me.m_AccessPassforSet = GetAccessPassForSetData()
         Dim bdata(MAX_DATA_LEN - 1) As Byte
 
-        If GetMacAddressByBytes().Length = 0 Then
+        Dim baccesspass() As Byte = GetAccessPassForGetData()
+        If baccesspass.Length = 0 Then
             lastError = EErrorCode.KMSHARE_ERR_FAILED_GET_MACADDR
             Return ""
         End If
-        Dim baccesspass() As Byte = GetAccessPassForGetData()
         Dim rtnval As Integer = KMShare_GetData(bdata(0), MAX_DATA_LEN, baccesspass(0), nDataNo)
         Dim lasterr As UInteger = KMShare_GetLastError()
         ' The native code must be one of the enum's values. Any other value has no name, and then
@@ -185,6 +185,8 @@ Public Class KMShareProxy
     Private Function GetAccessPassForGetData() As Byte()
         Dim ret(11) As Byte
         Dim bmac As Byte() = GetMacAddressByBytes()
+        ' No address read: no pass, an empty array as the address.
+        If bmac.Length = 0 Then Return bmac
         Array.Copy(bmac, ret, 6)
         ' The address is repeated, so A B C D E F becomes A B C D E F A B C D E F. After the pair
         ' swap it is B A D C F E B A D C F E.
