@@ -35,6 +35,27 @@ Public Class SdkLibV69Tests
         Return data.Address.AbbrCollection.Cast(Of Device.Address.CAbbr)().Select(Function(a) a.Name).Where(Function(n) Not String.IsNullOrEmpty(n)).ToArray()
     End Function
 
+    Private Shared Function UserNames(ByVal data As Device.CDeviceData) As String()
+        Return data.Authentication.UserCollection.Cast(Of Device.UserAuth.CUserInfo)().Select(Function(u) u.AuthUserSetting.UserName).ToArray()
+    End Function
+
+    ''' <summary>Loads the device and prepares it for editing as a device plug-in does: the edit and the state before it start from the device's data.</summary>
+    Private Function LoadForEdit(ByVal info As CDeviceManagementInfo) As CDevice
+        Dim device As CDevice = Load(info).Device
+        device.DeviceData = device.DeviceDataB02.Copy()
+        device.DeviceDataB01 = device.DeviceDataB02.Copy()
+        Return device
+    End Function
+
+    Private Function Write(ByVal device As CDevice, ByVal info As CDeviceManagementInfo) As CWriteController
+        Dim writer As CWriteController = Nothing
+        StandInDevice.OnUiThread(Sub()
+                                     writer = New CWriteController(m_Device.Folder, m_Device.Folder, "key", device, info, False, False, Nothing)
+                                     writer.Execute()
+                                 End Sub)
+        Return writer
+    End Function
+
     <Fact>
     Public Sub LoadFillsTheDeviceWithTheAddressBookAndTheUsers()
         Dim controller As CLoadController = Load(DeviceInfo())
@@ -42,7 +63,7 @@ Public Class SdkLibV69Tests
         Assert.True(controller.LoadResult, controller.LastError.ToString())
         Dim data As Device.CDeviceData = controller.Device.DeviceDataB02
         Assert.Equal({"Sales", "Support", "Accounts"}, Names(data))
-        Assert.Equal({"alice", "bob"}, data.Authentication.UserCollection.Cast(Of Device.UserAuth.CUserInfo)().Select(Function(u) u.AuthUserSetting.UserName).ToArray())
+        Assert.Equal({"alice", "bob"}, UserNames(data))
     End Sub
 
     <Fact>
@@ -61,19 +82,12 @@ Public Class SdkLibV69Tests
     <Fact>
     Public Sub WriteLeavesTheChangedEntryOnTheDevice()
         Dim info As CDeviceManagementInfo = DeviceInfo()
-        Dim device As CDevice = Load(info).Device
-        ' As a device plug-in prepares a loaded device for editing: the edit and the state before it start from the device's data.
-        device.DeviceData = device.DeviceDataB02.Copy()
-        device.DeviceDataB01 = device.DeviceDataB02.Copy()
+        Dim device As CDevice = LoadForEdit(info)
         Dim entry As Device.Address.CAbbr = device.DeviceData.Address.AbbrCollection.Cast(Of Device.Address.CAbbr)().First(Function(a) a.Name = "Support")
         entry.Name = "Helpdesk"
         entry.EditFlag = EditFlag.Modified
 
-        Dim writer As CWriteController = Nothing
-        StandInDevice.OnUiThread(Sub()
-                                     writer = New CWriteController(m_Device.Folder, m_Device.Folder, "key", device, info, False, False, Nothing)
-                                     writer.Execute()
-                                 End Sub)
+        Dim writer As CWriteController = Write(device, info)
 
         Assert.True(writer.LoadResult, writer.LastError.ToString())
         Assert.Equal({"Sales", "Helpdesk", "Accounts"}, Names(Load(DeviceInfo()).Device.DeviceDataB02))
@@ -82,22 +96,16 @@ Public Class SdkLibV69Tests
     <Fact>
     Public Sub WriteRenamesAUserWhosePasswordIsNotSet()
         Dim info As CDeviceManagementInfo = DeviceInfo()
-        Dim device As CDevice = Load(info).Device
-        device.DeviceData = device.DeviceDataB02.Copy()
-        device.DeviceDataB01 = device.DeviceDataB02.Copy()
+        Dim device As CDevice = LoadForEdit(info)
         Dim user As Device.UserAuth.CUserInfo = device.DeviceData.Authentication.UserCollection.Cast(Of Device.UserAuth.CUserInfo)().First(Function(u) u.AuthUserSetting.UserName = "bob")
         user.AuthUserSetting.UserName = "robert"
         user.AuthUserSetting.Password = Nothing
         user.EditFlag = EditFlag.Modified
 
-        Dim writer As CWriteController = Nothing
-        StandInDevice.OnUiThread(Sub()
-                                     writer = New CWriteController(m_Device.Folder, m_Device.Folder, "key", device, info, False, False, Nothing)
-                                     writer.Execute()
-                                 End Sub)
+        Dim writer As CWriteController = Write(device, info)
 
         Assert.True(writer.LoadResult, writer.LastError.ToString())
-        Assert.Equal({"alice", "robert"}, Load(DeviceInfo()).Device.DeviceDataB02.Authentication.UserCollection.Cast(Of Device.UserAuth.CUserInfo)().Select(Function(u) u.AuthUserSetting.UserName).ToArray())
+        Assert.Equal({"alice", "robert"}, UserNames(Load(DeviceInfo()).Device.DeviceDataB02))
     End Sub
 
     <Fact>
