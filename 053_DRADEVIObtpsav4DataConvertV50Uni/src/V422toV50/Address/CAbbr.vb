@@ -63,9 +63,10 @@ Public Class CAbbr
                 ' failing IsEnableSendMode use up no row. Eligible entries beyond the collected
                 ' rows are not moved.
                 For Each source As V422.Device.Address.CAbbr In sourceList
+                    If destIndex >= addCnt Then Exit For
                     Select Case source.EditFlag
                         Case V422.Device.Common.CEnumDefine.EEditFlag.Appended
-                            If IsEnableSendMode(source) = True AndAlso destIndex < addCnt Then
+                            If IsEnableSendMode(source) = True Then
                                 ' The row is not Nothing here, so ConvertItem updates the existing
                                 ' row object instead of creating one.
                                 ConvertItem(source, destList(addList(destIndex)))
@@ -74,12 +75,12 @@ Public Class CAbbr
                         Case V422.Device.Common.CEnumDefine.EEditFlag.Deleted
                             'イベントが削除の時はデータ追加の必要なし
                         Case V422.Device.Common.CEnumDefine.EEditFlag.Registered
-                            If IsEnableSendMode(source) = True AndAlso destIndex < addCnt Then
+                            If IsEnableSendMode(source) = True Then
                                 ConvertItem(source, destList(addList(destIndex)))
                                 destIndex += 1
                             End If
                         Case V422.Device.Common.CEnumDefine.EEditFlag.Modified
-                            If IsEnableSendMode(source) = True AndAlso destIndex < addCnt Then
+                            If IsEnableSendMode(source) = True Then
                                 ConvertItem(source, destList(addList(destIndex)))
                                 destIndex += 1
                             End If
