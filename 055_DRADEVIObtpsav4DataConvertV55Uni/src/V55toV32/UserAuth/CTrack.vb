@@ -77,20 +77,18 @@ Public Class CTrack
                     ' n-th source item flagged Clean, Created or Modified is written into the n-th
                     ' changed slot.
                     For Each sourceItem In sourceList
+                        If intChangeItemCounter >= intChangeItemIndexLength Then Exit For
                         Select Case sourceItem.EditFlag
                             '-------------------------
                             '送信側の変更状態チェック
                             '-------------------------
                             Case V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
-                                If intChangeItemCounter >= intChangeItemIndexLength Then Exit For
                                 ConvertItem(sourceItem, .Item(intChangeItemIndexList(intChangeItemCounter)))
                                 intChangeItemCounter += 1
                             Case V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
-                                If intChangeItemCounter >= intChangeItemIndexLength Then Exit For
                                 ConvertItem(sourceItem, .Item(intChangeItemIndexList(intChangeItemCounter)))
                                 intChangeItemCounter += 1
                             Case V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
-                                If intChangeItemCounter >= intChangeItemIndexLength Then Exit For
                                 ConvertItem(sourceItem, .Item(intChangeItemIndexList(intChangeItemCounter)))
                                 intChangeItemCounter += 1
                             ' Source items with any other flag are skipped and take no destination
