@@ -41,9 +41,9 @@ Public Class CAbbr
         Dim src_index As Integer = 0
 
         With destList
-            ' Nothing is done unless intStartIndex is below .Count - 1. For a list of 5 items, a
-            ' start of 4 or more finds no slots.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is done unless intStartIndex is at most .Count - 1. For a list of 5 items, a
+            ' start of 5 or more finds no slots.
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     ' A slot is free only when its flag is exactly eADD or exactly the combined
                     ' eDEL Or eMOD value. Any other flag, including eDEL alone, leaves the slot as
@@ -74,8 +74,9 @@ Public Class CAbbr
                                 If IsEnableSendMode(source) Then
                                     ' The slot item is passed as dest, so ConvertItem overwrites
                                     ' its fields, including EditFlag, instead of creating a new
-                                    ' entry. Sources fill slots in order, and more qualifying
-                                    ' sources than slots would index past the end of add_index.
+                                    ' entry. Sources fill slots in order, and qualifying
+                                    ' sources beyond the number of slots are not written.
+                                    If src_index >= add_num Then Exit For
                                     ConvertItem(source, .Item(add_index(src_index)))
                                     src_index += 1
                                 End If
