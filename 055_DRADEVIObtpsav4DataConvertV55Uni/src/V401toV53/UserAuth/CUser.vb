@@ -53,9 +53,9 @@ Public Class CUser
         Dim intLoopCount As Integer = 0
 
         With destList
-            ' This runs only when intStartIndex is before the last item. Otherwise the function
+            ' This runs only when intStartIndex is within the list. Otherwise the function
             ' returns 0 and leaves destList unchanged.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
 
                 '追加する領域数を求めてバッファに格納
                 For iLoop = intStartIndex To .Count - 1
@@ -84,8 +84,8 @@ Public Class CUser
                 If intCount > 0 Then
 
                     ' Source records flagged None, Add or Delete fill the collected slots in list
-                    ' order. Records with any other flag are skipped and use no slot. There must
-                    ' be at least as many slots as such records.
+                    ' order. Records with any other flag are skipped and use no slot. Records
+                    ' beyond the slots are not written.
                     For Each source As Old.CUserInfo In sourceList
 
                         Select Case source.EditFlag
@@ -94,6 +94,7 @@ Public Class CUser
                             Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                If intLoopCount >= intCount Then Exit For
                                 ' The record is converted into the existing slot object, so the
                                 ' slot keeps any field that ConvertItem does not set.
                                 ConvertItem(source, .Item(intDestArr(intLoopCount)), oAppOption)
