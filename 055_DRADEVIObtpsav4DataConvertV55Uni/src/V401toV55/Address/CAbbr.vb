@@ -60,10 +60,10 @@ Namespace V401toV55.Address
             Dim arrEditIndex() As Integer = Nothing
 
             With destList
-                ' The scan only runs when intStartIndex is below Count - 1; otherwise nothing is
-                ' written and 0 is returned. For example, with 5 items a start of 4 or more skips
+                ' The scan only runs when intStartIndex is below Count; otherwise nothing is
+                ' written and 0 is returned. For example, with 5 items a start of 5 or more skips
                 ' all work.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     'Index of inserted or deleted item is just registered at the array.
                     For i = intStartIndex To .Count - 1
                         'Check EditFlag
@@ -87,7 +87,7 @@ Namespace V401toV55.Address
                                 Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                     DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                     DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
-                                    If IsEnableSendMode(sourceItem) Then
+                                    If j < intEditCount AndAlso IsEnableSendMode(sourceItem) Then
                                         ' Each qualifying source entry takes the next recorded
                                         ' slot. Because the slot object is not Nothing,
                                         ' ConvertItem writes into it rather than allocating a new
