@@ -97,10 +97,10 @@ Namespace V40toV53.Address
 			With destList
 				iii = 0
 				ii = 0
-				' Mapping runs only while intStartIndex is below Count - 1; otherwise 0 is
+				' Mapping runs only while intStartIndex is at most Count - 1; otherwise 0 is
 				' returned. For example, with Count 5, start 3 scans indexes 3 and 4, while start
-				' 4 scans nothing.
-				If intStartIndex < .Count - 1 Then
+				' 4 scans index 4 only.
+				If intStartIndex <= .Count - 1 Then
 					For i = intStartIndex To .Count - 1
 
 						' Only slots flagged update or delete are reused. Insert, notEdit and all
@@ -132,11 +132,10 @@ Namespace V40toV53.Address
 
                                     ' 送信形式のチェック(TMEXテスト ** でFTPの場合データが引き継がれない)
                                     ' FTP以外の送信形式の場合 変換を行います。
-                                    If IsEnableSendMode(sourceAbbr) Then
+                                    If iii < ii AndAlso IsEnableSendMode(sourceAbbr) Then
 									' Pairing is by position only: the k-th qualifying source
-									' entry overwrites slot intMap(k). The number of qualifying
-									' source entries must not exceed ii, or intMap(iii) throws
-									' IndexOutOfRangeException. The slot is not Nothing, so
+									' entry overwrites slot intMap(k). Qualifying source entries
+									' beyond the ii available slots are not written. The slot is not Nothing, so
 									' ConvertItem fills that existing object.
 									ConvertItem(sourceAbbr, .Item(intMap(iii)))
 									iii += 1
