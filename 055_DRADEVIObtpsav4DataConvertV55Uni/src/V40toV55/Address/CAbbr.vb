@@ -125,9 +125,9 @@ Public Class CAbbr
         ' reset(-1) declares an empty array. It grows by one element for each free slot found.
         Dim reset(-1) As Integer
         Dim ConvertedIndex As Integer = 0
-        ' Slots are scanned only when intStartIndex is below destList.Count - 1. A start at the
-        ' last index or beyond returns 0 without touching destList.
-        If (intStartIndex < (destList.Count - 1)) Then
+        ' Slots are scanned only when intStartIndex is at most destList.Count - 1. A start
+        ' beyond the last index returns 0 without touching destList.
+        If (intStartIndex <= (destList.Count - 1)) Then
             'resetフラグが設定されている値を取得
             For i = intStartIndex To destList.Count - 1
                 '全て選択かresetされているもので、該当するものを取得
@@ -147,6 +147,7 @@ Public Class CAbbr
                 ' destList flags Original, Blank, Reset, Edit, Blank, reset is {1, 2, 4}. The
                 ' first three eligible source entries land in slots 1, 2 and 4.
                 For Each bbr As DataObjectV40.Device.Address.CAbbr In sourceList
+                    If (ConvertedIndex >= Cont) Then Exit For
                     '空白以外のものを割り当てる(送信モードが扱えないものは除く)
                     Select Case bbr.EditFlag
                         ' Only Original, FalseOriginal and Edit source entries are moved. Any
@@ -159,8 +160,7 @@ Public Class CAbbr
                             If (IsEnableSendMode(bbr) = True) Then
                                 ' The existing slot object is passed in, so ConvertItem overwrites
                                 ' it rather than creating a new one. reset has only Cont elements,
-                                ' so an eligible source entry past that count indexes beyond the
-                                ' end of reset.
+                                ' so the loop ends once every free slot has been written.
                                 ConvertItem(bbr, destList(reset(ConvertedIndex)))
                                 ConvertedIndex += 1
                             End If
