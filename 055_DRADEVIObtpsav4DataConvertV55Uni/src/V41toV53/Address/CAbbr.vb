@@ -55,7 +55,7 @@ Namespace V41toV53.Address
                 '
                 '旧機キーリストに対応する新機キーリストの現在のインデックスを取得
                 '新機編集開始インデックスまで
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Collects, in ascending order, the positions from intStartIndex onward whose
                     ' EditFlag is 2 or 4. Only these positions may be overwritten. Example:
                     ' intStartIndex 3, Count 8 and flags 2, 1, 4, 4, 0 at positions 3 to 7 give
@@ -83,7 +83,7 @@ Namespace V41toV53.Address
                                 Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
-                                    If IsEnableSendMode(analysis) Then
+                                    If IsEnableSendMode(analysis) AndAlso intDestCnt < intCounter Then
                                         ' Fields that ConvertItem does not assign keep the values
                                         ' this existing entry already had.
                                         CAbbr.ConvertItem(analysis, .Item(intTarget(intDestCnt)))
