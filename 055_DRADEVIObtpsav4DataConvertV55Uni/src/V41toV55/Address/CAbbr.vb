@@ -50,7 +50,7 @@ Public Class CAbbr
 
 
         With destList
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 ' Collect, in ascending order, the dest positions from intStartIndex on whose item
                 ' is marked Removed or Changed; these are the slots that get overwritten in place.
                 For ii = intStartIndex To .Count - 1
@@ -73,7 +73,7 @@ Public Class CAbbr
                                  DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Sources marked Removed never take a slot.
-                                If IsEnableSendMode(source) = True Then
+                                If IsEnableSendMode(source) = True AndAlso intdestListIndex < intCount Then
                                     'ExMode制約：送信タイプがSMBの短縮は取り込まない
                                     ConvertItem(source, .Item(arryIndex(intdestListIndex)))
                                     intdestListIndex += 1
