@@ -56,7 +56,7 @@ Public Class CAbbr
 
 		With destList
 			'配列切取り
-			If intStartIndex < .Count - 1 Then
+			If intStartIndex <= .Count - 1 Then
 				For i = intStartIndex To .Count - 1
 					Select Case .Item(i).EditFlag
 						Case EEditFlag.Appended, EEditFlag.Modified
@@ -74,7 +74,7 @@ Public Class CAbbr
 					For Each itemSource As SrcAddress.CAbbr In sourceList
 						Select Case itemSource.EditFlag
 							Case SrcEnum.EEditFlag.Registered, SrcEnum.EEditFlag.Registered, SrcEnum.EEditFlag.Deleted
-                                If IsEnableSendMode(itemSource) = True Then
+                                If IsEnableSendMode(itemSource) = True AndAlso inCnt < n Then
                                     ' Each copied source entry takes the next recorded slot.
                                     ' ConvertItem fills the existing object, so the entry keeps
                                     ' its position in destList.
