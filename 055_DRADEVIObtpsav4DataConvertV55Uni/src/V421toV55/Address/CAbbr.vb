@@ -73,9 +73,9 @@ Public Class CAbbr
 
 		With destList
 
-			' When intStartIndex is at or past the last index of destList, the function exits with
+			' When intStartIndex is past the last index of destList, the function exits with
 			' its default return value of 0 and nothing is written.
-			If intStartIndex >= .Count - 1 Then
+			If intStartIndex >= .Count Then
 				Exit Function
 			End If
 
@@ -96,6 +96,7 @@ Public Class CAbbr
 
 				' 更新
 				For Each source As DataObjectV421.Device.Address.CAbbr In sourceList
+					If intExecuteIndex >= intTargetCount Then Exit For
 
 					' The k-th source entry that has flag NONE_, New or Update and passes
 					' IsEnableSendMode goes to the k-th target position. Other source entries use
@@ -103,8 +104,8 @@ Public Class CAbbr
 					Select Case source.EditFlag
 						Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
 
-							' Qualifying source entries must not outnumber target positions, or
-							' intTargetIndex(intExecuteIndex) throws IndexOutOfRangeException.
+							' Qualifying source entries beyond the target positions are not
+							' moved; the loop ends once every position is written.
 							If IsEnableSendMode(source) Then
 								' The target is not Nothing here, so ConvertItem fills that
 								' existing item in place instead of creating one.
