@@ -56,9 +56,9 @@ Public Class CAbbr
         Dim intEdit As Integer = 0
         Dim delSet As Integer = 0
 
-        ' Nothing is rewritten and 0 is returned unless intStartIndex is below the last index of
-        ' destList.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is rewritten and 0 is returned unless intStartIndex is at or below the last
+        ' index of destList.
+        If intStartIndex <= destList.Count - 1 Then
             '編集された箇所のインデックスを取得
             For i = intStartIndex To destList.Count - 1
                 Select Case destList.Item(i).EditFlag
@@ -84,9 +84,9 @@ Public Class CAbbr
                             ' Skipped send modes do not use up a slot, so delSet counts only
                             ' converted items.
                             If IsEnableSendMode(item) = True Then
-                                ' Precondition: qualifying source items must not outnumber the
-                                ' collected slots. Otherwise destEditList(delSet) throws
-                                ' IndexOutOfRangeException.
+                                ' Qualifying source items beyond the collected slots are not
+                                ' written.
+                                If delSet >= intEdit Then Exit For
                                 ConvertItem(item, destList.Item(destEditList(delSet)))
                                 delSet = delSet + 1
                             End If
