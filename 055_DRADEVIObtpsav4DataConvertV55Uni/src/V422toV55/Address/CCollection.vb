@@ -47,7 +47,7 @@ Public Class CAbbr
 
         With destList
             '移動数チェック
-            If intStartIndex >= (.Count - 1) Then
+            If intStartIndex >= .Count Then
                 Return 0
             End If
 
@@ -76,6 +76,9 @@ Public Class CAbbr
 
             '上書き
             For Each source As DataObjectV422.Device.Address.CAbbr In sourceList
+                If intMoveDataCnt >= intDestIndexCnt Then
+                    Exit For
+                End If
                 ' Only sources flagged None, New or IsolationSoftDelete are moved. Any other flag,
                 ' or a send mode rejected by IsEnableSendMode, skips the entry without using up a
                 ' slot.
