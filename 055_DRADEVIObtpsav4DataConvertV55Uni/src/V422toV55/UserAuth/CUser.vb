@@ -30,9 +30,9 @@ Namespace V422toV55.UserAuth
             Dim intRtn As Integer = 0
             Dim oConvertItem As DataObjectV422.Device.UserAuth.CUserInfo
 
-            ' Nothing is written, and 0 is returned, unless intStartIndex is below the last index.
-            ' A start on the last slot or past the end is skipped.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is written, and 0 is returned, unless intStartIndex is at or below the last
+            ' index. A start past the end is skipped.
+            If intStartIndex <= destList.Count - 1 Then
                 ' Collects, in ascending order, the indices of destination records flagged Update
                 ' or Add. Only these records can receive converted data.
                 For i = intStartIndex To destList.Count - 1
@@ -50,6 +50,7 @@ Namespace V422toV55.UserAuth
                     ' Delete is converted into the n-th collected destination slot, overwriting it
                     ' in place.
                     For Each oConvertItem In sourceList
+                        If intRtn >= vCnt Then Exit For
                         Select Case oConvertItem.EditFlag
                             Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ConvertItem(oConvertItem, destList.Item(v(intRtn)), oAppOption)
