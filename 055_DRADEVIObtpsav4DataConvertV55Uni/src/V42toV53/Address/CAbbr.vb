@@ -44,9 +44,9 @@ Public Class CAbbr
         Dim intChangeIndexes() As Integer = Nothing
         Dim intChangeCnt As Integer = 0
         Dim intMoveCnt As Integer = 0
-        ' Runs only when intStartIndex is before the last index of destList; otherwise no slot is
+        ' Runs only when intStartIndex is not past the last index of destList; otherwise no slot is
         ' recorded and 0 is returned.
-        If (intStartIndex < destList.Count - 1) Then
+        If (intStartIndex < destList.Count) Then
 
             ' First pass: record, in list order, the positions from intStartIndex onward whose
             ' flag is Change_Detail or Delete; these are the slots that get overwritten.
@@ -69,13 +69,14 @@ Public Class CAbbr
             If (intChangeCnt > 0) Then
                 ' Second pass: each selected source item (no operation, change detail or add
                 ' entry) with a supported send mode goes into the next recorded slot in source
-                ' order, so such items must not outnumber the slots.
+                ' order; items beyond the slots are not written.
                 For Each sourceItem As V42.Device.Address.CAbbr In sourceList
                     Select Case sourceItem.EditFlag
                         Case V42.Device.Common.CEnumDefine.EEditFlag.Registered, _
                              V42.Device.Common.CEnumDefine.EEditFlag.Modified,
                              V42.Device.Common.CEnumDefine.EEditFlag.Appended
                             If (IsEnableSendMode(sourceItem)) Then
+                                If (intMoveCnt >= intChangeCnt) Then Exit For
                                 ' The existing entry is overwritten in place, its EditFlag
                                 ' included; members ConvertItem does not assign keep their old
                                 ' values.
