@@ -49,9 +49,9 @@ Public Class CUser
         'Add Items only
         '******************************************************
         With destList
-            ' Nothing is moved unless intStartIndex is below Count - 1; with Count 5, a start of 0
-            ' to 3 scans the list, and 4 or more returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved unless intStartIndex is below Count; with Count 5, a start of 0
+            ' to 4 scans the list, and 5 or more returns 0.
+            If intStartIndex < .Count Then
                 '******************************************************
                 'Make List of append to append Items
                 '******************************************************
@@ -72,8 +72,8 @@ Public Class CUser
                 '******************************************************
                 If intDestCount > 0 Then
                     ' Pairing is by position: the nth source item flagged InitValue_, Default_ or
-                    ' Through_ overwrites the nth collected slot, so there must be no more such
-                    ' source items than slots. Other source items are skipped and use no slot.
+                    ' Through_ overwrites the nth collected slot; such source items beyond the
+                    ' slots are left. Other source items are skipped and use no slot.
                     For Each item As V4.DataObjectV42.Device.UserAuth.CUserInfo In sourceList
                         Select Case item.EditFlag
                             Case V4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
@@ -81,6 +81,7 @@ Public Class CUser
                                 V4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Passing the existing item as dest updates it in place, so
                                 ' destList itself is never reassigned.
+                                If intMoveCount >= intDestCount Then Exit For
                                 ConvertItem(item, .Item(intAppendIndexList(intMoveCount)), oAppOption)
                                 intMoveCount = intMoveCount + 1
                         End Select
