@@ -58,9 +58,8 @@ Public Class CUser
         Dim listIndex As Integer
         Dim sourceItem As DataObjectV50.Device.UserAuth.CUserInfo
 
-        ' Returns 0 without scanning when the start index is at or after the last entry, so a lone
-        ' last entry is never a target.
-        If intStartIndex >= destList.Count - 1 Then
+        ' Returns 0 without scanning when the start index is past the last entry.
+        If intStartIndex >= destList.Count Then
             Return targetListCount
         End If
         ' Collects, in list order, the indexes of target entries flagged Modify or Erase; only
@@ -91,6 +90,9 @@ Public Class CUser
                      DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
                      DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
 
+                    If listIndex >= targetListCount Then
+                        Exit For
+                    End If
                     ' The converted values are written into the existing destination object, so
                     ' the return value is not needed here.
                     ConvertItem(sourceItem, destList(targetListIndex(listIndex)), oAppOption, IsMonochrome)
