@@ -71,7 +71,7 @@ Namespace V50toV55.Address
 			' インデックスの保持
 			'   （変換先のIndexと設定する変換元のIndexを保持する）
 			With destList
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					' Only destination entries from intStartIndex onward whose EditFlag is Modify
 					' or NE become slots for overwriting. All other destination entries are left
 					' untouched.
@@ -93,6 +93,7 @@ Namespace V50toV55.Address
 						' with slots at 5 and 8 and qualifying sources A and B, A is written into
 						' entry 5 and B into entry 8.
 						For Each _sourceCAbbr In sourceList
+							If _procCount >= _intCnt Then Exit For
 							' Source flags use the v5.0 enum and destination flags the v5.5 enum.
 							' Only Unknown, Add and Modify sources are written, and scan-only
 							' entries are skipped as in CreateCollection.
@@ -103,9 +104,8 @@ Namespace V50toV55.Address
 									If IsEnableSendMode(_sourceCAbbr) Then
 										' The slot entry is not Nothing here because its EditFlag
 										' was read above, so ConvertItem overwrites its fields in
-										' place. There must be no more qualifying sources than
-										' collected slots, or _intIndexList is indexed past its
-										' end.
+										' place. Qualifying sources beyond the collected slots are
+										' not moved.
 										ConvertItem(_sourceCAbbr, .Item(_intIndexList(_procCount)))
 										_procCount += 1
 									End If
