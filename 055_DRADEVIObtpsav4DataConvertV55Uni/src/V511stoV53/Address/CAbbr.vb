@@ -53,7 +53,7 @@ Public Class CAbbr
         cnt = 0
         Dim intOrgItemCount As Integer = 0
 
-        If intStartIndex < myNextList.Count - 1 Then
+        If intStartIndex <= myNextList.Count - 1 Then
 
 
             ' Collects the reusable slot indices first, so the source loop below can fill them in
@@ -82,8 +82,7 @@ Public Class CAbbr
             If cnt > 0 Then
 
 
-                ' The number of qualifying source entries must not exceed cnt. CntArray has no
-                ' element beyond cnt - 1, so an extra entry raises an index error.
+                ' Qualifying source entries beyond the cnt slots are not moved.
                 For Each Source In sourceList
 
                     ' Source entries flagged Del, or with any flag not listed, are not moved and
@@ -91,6 +90,7 @@ Public Class CAbbr
                     Select Case Source.EditFlag
                         Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
                             If IsEnableSendMode(Source) = True Then
+                                If intOrgItemCount >= cnt Then Exit For
                                 ' The existing destination object is filled in place. Members that
                                 ' ConvertItem does not assign keep whatever the reused entry held
                                 ' before.
