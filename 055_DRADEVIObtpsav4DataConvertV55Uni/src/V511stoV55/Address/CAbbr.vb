@@ -52,10 +52,10 @@ Namespace V511stoV55.Address
 
             Dim sourceItem As DataObjectV511s.Device.Address.CAbbr
             With destList
-                ' The scan runs only when intStartIndex is below Count - 1. With Count 5, a start
-                ' of 3 scans indices 3 and 4. A start of 4 or more, or an empty list, returns 0
+                ' The scan runs only when intStartIndex is below Count. With Count 5, a start
+                ' of 3 scans indices 3 and 4. A start of 5 or more, or an empty list, returns 0
                 ' with no changes.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex < .Count Then
                     ' Find list need edit
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
@@ -71,10 +71,10 @@ Namespace V511stoV55.Address
                     ' Loop in SourceList
                     If j > 0 Then
                         ' The k-th qualifying source entry overwrites the destination entry at
-                        ' iIndex(k), so the two are paired purely by order. If more source entries
-                        ' qualify than there are j slots, iIndex(k) throws
-                        ' IndexOutOfRangeException.
+                        ' iIndex(k), so the two are paired purely by order. Once all j slots are
+                        ' written, the remaining source entries are not moved.
                         For Each sourceItem In sourceList
+                            If k >= j Then Exit For
                             Select Case sourceItem.EditFlag
                                 ' Source entries flagged Deleted, UnUpdated or Updated are
                                 ' consumed. Any other flag is skipped and takes no destination
