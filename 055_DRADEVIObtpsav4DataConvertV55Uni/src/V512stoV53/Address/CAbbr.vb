@@ -57,7 +57,7 @@ Namespace V512stoV53.Address
 			intListCnt = 0
 
 			With destList
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					For intIdx = intStartIndex To .Count - 1
 						Select Case .Item(intIdx).EditFlag
 							Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -77,7 +77,7 @@ Namespace V512stoV53.Address
 								Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
 									' An entry rejected by IsEnableSendMode does not take a slot,
 									' so later entries move up.
-									If IsEnableSendMode(oldItem) Then
+									If calIdx < intListCnt AndAlso IsEnableSendMode(oldItem) Then
 										'編集後、ホストでコピーする
 										ConvertItem(oldItem, .Item(intList(calIdx)))
 										calIdx += 1
