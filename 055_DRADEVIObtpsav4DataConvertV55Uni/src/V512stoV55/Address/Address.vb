@@ -40,10 +40,10 @@ Namespace V512stoV55.Address
             Dim intTransCount As Integer = 0
             Dim destWork As CAbbrCollection = destList
 
-            ' Nothing is written unless intStartIndex is below Count - 1, so at least two slots
-            ' remain; with 10 slots, a start of 8 scans slots 8 and 9, while a start of 9 returns
-            ' 0.
-            If intStartIndex < destWork.Count - 1 Then
+            ' Nothing is written unless intStartIndex is below Count, so at least one slot
+            ' remains; with 10 slots, a start of 8 scans slots 8 and 9, while a start of 9 scans
+            ' slot 9 only.
+            If intStartIndex < destWork.Count Then
                 For i = intStartIndex To destWork.Count - 1
                     ' Only slots whose edit flag is Modify or Add are collected as targets; every
                     ' other slot is left unchanged.
@@ -62,6 +62,7 @@ Namespace V512stoV55.Address
                 ' If no slot qualifies, the source list is not read and 0 is returned.
                 If intTransCount > 0 Then
                     For Each obj As DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Address.CAbbr In sourceList
+                        If intCount >= intTransCount Then Exit For
                         Select Case obj.EditFlag
                             ' Source entries with any other edit flag are not written and use up
                             ' no slot.
@@ -69,9 +70,8 @@ Namespace V512stoV55.Address
                                 ' 利用不可の場合は条件コードが存在しないため continue
                                 If IsEnableSendMode(obj) Then
                                     ' Qualifying source entries fill the collected slots in order,
-                                    ' so the first goes to the slot in aryIndex(0). There must be
-                                    ' no more qualifying source entries than collected slots, or
-                                    ' aryIndex(intCount) is out of range.
+                                    ' so the first goes to the slot in aryIndex(0). Qualifying
+                                    ' source entries beyond the collected slots are not moved.
                                     DRADEVIO.bt.psa.v4.DataConvertV55.UnityToUnity.V512stoV55.Address.CAbbr.ConvertItem(obj, destWork.Item(aryIndex(intCount)))
                                     intCount += 1
                                 End If
