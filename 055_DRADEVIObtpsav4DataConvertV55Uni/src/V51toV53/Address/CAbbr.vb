@@ -39,9 +39,9 @@ Namespace V51toV53.Address
 
             Dim item As DataObjectV51.Device.Address.CAbbr
             With destList
-                ' Nothing is written unless intStartIndex is below Count - 1; the result is then
+                ' Nothing is written unless intStartIndex is below Count; the result is then
                 ' 0.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     'これからコピーするアイテムへのエディットフラグ編集可能数を設定
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
