@@ -55,9 +55,9 @@ Namespace V51toV53.UserAuth
             Dim updateCount As Integer = 0
             Dim sourceItemIndex As Integer = 0
 
-            ' Returns 0 without converting anything when the start index is at or past the last
-            ' destination index. A start index equal to Count - 1 is included in that case.
-            If intStartIndex >= destList.Count - 1 Then
+            ' Returns 0 without converting anything when the start index is past the last
+            ' destination index. A start index equal to Count - 1 still converts that slot.
+            If intStartIndex >= destList.Count Then
                 Return sourceItemIndex
             End If
 
@@ -83,13 +83,14 @@ Namespace V51toV53.UserAuth
             End If
 
             ' Source items flagged None, Add or Modify take the collected slots in order. Other
-            ' items are skipped and use no slot. The number of such items must not exceed
-            ' updateCount, because each one indexes updateFrom.
+            ' items are skipped and use no slot. Items beyond the updateCount slots are not
+            ' converted.
             For Each sourceItem As DataObjectV51.Device.UserAuth.CUserInfo In sourceList
                 Select Case sourceItem.EditFlag
                     Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered, _
                             DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, _
                             DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                        If sourceItemIndex >= updateCount Then Exit For
                         ' Converts in place into the existing destination item rather than adding
                         ' a new one.
                         ConvertItem(sourceItem, destList(updateFrom(sourceItemIndex)), oAppOption, IsMonochrome)
