@@ -49,10 +49,10 @@ Namespace V51toV55.Address
 
             'New
             With destList
-                ' Scanning happens only when intStartIndex is at least two below Count. With Count
-                ' 5, start 3 scans slots 3 and 4, but start 4 scans nothing. An empty destList
+                ' Scanning happens only when intStartIndex is below Count. With Count
+                ' 5, start 3 scans slots 3 and 4, and start 4 scans slot 4. An empty destList
                 ' (Count - 1 = -1) is skipped entirely.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     'index分の短縮が作成済み
                     'NEWに対象となるデータがあるか調査し、あればデータを作成する
                     For intLoop = intStartIndex To .Count - 1
@@ -73,6 +73,7 @@ Namespace V51toV55.Address
                     If 0 < lngCount Then
                         'NEWに対象データが見つかろう場合、該当するデータを検索し、インデックスを保ったまま代入
                         For Each sourceItem As DRADEVIO.bt.psa.v4.DataObjectV51.Device.Address.CAbbr In sourceList
+                            If j >= lngCount Then Exit For
                             ' Deleted source items fall through the Select. They neither use up a
                             ' slot nor count toward j.
                             Select Case sourceItem.EditFlag
@@ -82,9 +83,8 @@ Namespace V51toV55.Address
                                     If CAbbr.IsEnableSendMode(sourceItem) Then
                                         ' Source items are paired with flagged slots purely by
                                         ' order: the j-th qualifying source item overwrites the
-                                        ' j-th Edit/Add slot, whatever its AbbrNo. If more source
-                                        ' items qualify than slots were flagged, target(j) runs
-                                        ' past the array and throws IndexOutOfRangeException.
+                                        ' j-th Edit/Add slot, whatever its AbbrNo. Source items
+                                        ' beyond the flagged slots are not moved.
                                         CAbbr.ConvertItem(sourceItem, .Item(target(j)))
                                         j += 1
                                     End If
