@@ -43,8 +43,8 @@ Namespace V521toV53.UserAuth
             intTgtCount = 0
             Dim intActCount As Integer = 0
             ' The scan starts at intStartIndex and only runs when intStartIndex is less than
-            ' destList.Count - 1. Otherwise nothing is updated and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            ' destList.Count. Otherwise nothing is updated and 0 is returned.
+            If intStartIndex < destList.Count Then
                 For i = intStartIndex To destList.Count - 1
                     '編集フラグを基に更新対象決定
                     Select Case destList.Item(i).EditFlag
@@ -76,9 +76,9 @@ Namespace V521toV53.UserAuth
                             DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.REGISTERED, _
                             DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The return value is ignored because ConvertItem updates the
-                                ' given dest object in place. There must be no more qualifying
-                                ' sources than intTgtCount, or intTgtAry(intActCount) throws
-                                ' IndexOutOfRangeException.
+                                ' given dest object in place. Once all intTgtCount slots are
+                                ' filled, the remaining qualifying sources are not moved.
+                                If intActCount >= intTgtCount Then Exit For
                                 ConvertItem(userInfo, destList.Item(intTgtAry(intActCount)), oAppOption, IsMonochrome)
                                 intActCount += 1
                         End Select
