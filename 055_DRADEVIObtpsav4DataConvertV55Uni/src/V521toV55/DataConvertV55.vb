@@ -39,7 +39,7 @@ Namespace V521toV55
 				work = destList
 				With work
 					'データなし時を考慮
-					If intStartIndex < .Count - 1 Then
+					If intStartIndex < .Count Then
 						'宛先位置確定
 						For index As Integer = intStartIndex To .Count - 1
 							' Only slots flagged eNew or eNochg are reused as targets; slots with
