@@ -48,7 +48,7 @@ Namespace V521toV55.UserAuth
             Dim i As Integer
             Dim cnt As Integer = 0
             '移送先領域の編集可能な要素数をカウント 
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 Dim editdest() As Integer = Nothing
                 Dim cntEditable As Integer = 0
                 For i = intStartIndex To destList.Count - 1
@@ -75,6 +75,7 @@ Namespace V521toV55.UserAuth
                                 ' ConvertItem writes into the existing destination object, so the
                                 ' return value is not needed here. cnt counts both the next slot
                                 ' to fill and the items moved.
+                                If cnt >= cntEditable Then Exit For
                                 ConvertItem(oDOSource, destList.Item(editdest(cnt)), oAppOption, IsMonochrome)
                                 cnt += 1
                         End Select
