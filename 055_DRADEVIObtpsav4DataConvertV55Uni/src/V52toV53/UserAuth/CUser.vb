@@ -61,7 +61,7 @@ Namespace V52toV53.UserAuth
                 ' intStartIndex on that are flagged insert or delete_insert. The second fills
                 ' those rows. Rows with other flags are never touched, and no row is added or
                 ' removed.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -82,8 +82,10 @@ Namespace V52toV53.UserAuth
                             Select Case SourceItem.EditFlag
                                 ' The n-th source item flagged all, delete or modify is written
                                 ' into the n-th collected row. Items with any other flag are
-                                ' skipped and use up no row.
+                                ' skipped and use up no row. Items beyond the collected rows are
+                                ' not written.
                                 Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If inxSource >= intAddRowCount Then Exit For
                                     ' The row is changed in place through the object reference, so
                                     ' the returned value is not needed.
                                     ConvertItem(SourceItem, .Item(intAddRowList(inxSource)), oAppOption, IsMonochrome)
