@@ -38,9 +38,9 @@ Namespace V52toV55.Address
       Dim intCount As Integer = 0
 
       With destList
-        ' Nothing is written and 0 is returned unless intStartIndex is below .Count - 1. For
-        ' example, with Count 5 only start indexes 0 to 3 do anything.
-        If intStartIndex < .Count - 1 Then
+        ' Nothing is written and 0 is returned unless intStartIndex is below .Count. For
+        ' example, with Count 5 only start indexes 0 to 4 do anything.
+        If intStartIndex < .Count Then
 
           For i = intStartIndex To .Count - 1
             Select Case .Item(i).EditFlag
@@ -56,6 +56,7 @@ Namespace V52toV55.Address
           If iCnt > 0 Then
 
             For Each dataV52 As DataObjectV52.Device.Address.CAbbr In sourceList
+              If intCount >= iCnt Then Exit For
 
               '変換元の送信機能をチェック
               Select Case dataV52.EditFlag
@@ -64,8 +65,7 @@ Namespace V52toV55.Address
                 Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
                   ' The n-th eligible source entry fills the n-th recorded slot. For example, with
                   ' slots at 2 and 4, the first eligible entry goes to 2 and the second to 4. Each
-                  ' eligible entry uses one slot, so the recorded slots must cover every eligible
-                  ' entry.
+                  ' eligible entry uses one slot; entries beyond the recorded slots are not moved.
                   If IsEnableSendMode(dataV52) Then
                     ' OK
                     ConvertItem(dataV52, .Item(intIndexList(intCount))) '編集していたデータに設定する
