@@ -45,7 +45,7 @@ Namespace V52toV55.UserAuth
       With destList
         ' This only overwrites destination entries that sit at or after intStartIndex and are
         ' flagged Update or Delete. Their positions are recorded first, in list order.
-        If intStartIndex < .Count - 1 Then
+        If intStartIndex < .Count Then
           For i = intStartIndex To destList.Count - 1
             Select Case .Item(i).EditFlag
               Case V55Common.CEnumDefine.EEditFlag.Modified, V55Common.CEnumDefine.EEditFlag.Deleted '更新or削除
@@ -60,8 +60,7 @@ Namespace V52toV55.UserAuth
           Next
 
           ' The nth source entry flagged Maintenance, Delete or Add is written into the nth
-          ' recorded position. So the source may hold no more such entries than positions were
-          ' recorded.
+          ' recorded position. Such entries beyond the recorded positions are left.
           If intConvertCount > 0 Then
             For Each userInfo In sourceList
               Select Case userInfo.EditFlag
@@ -69,6 +68,7 @@ Namespace V52toV55.UserAuth
                 Case V52Common.CEnumDefine.EEditFlag.Registered, V52Common.CEnumDefine.EEditFlag.Deleted, V52Common.CEnumDefine.EEditFlag.Appended
                   ' An existing dest is passed, so ConvertItem fills it in place and its return
                   ' value is not needed.
+                  If intIndex >= intConvertCount Then Exit For
                   ConvertItem(userInfo, .Item(intKeyIndexs(intIndex)), oAppOption, IsMonochrome)
                   intIndex += 1
                 Case Else
