@@ -169,18 +169,19 @@ Namespace V53toV322.UserAuth
                                 dest.PublicUserSetting.FunctionLimit.IsEnableFaxSend = True
                             End If
                             ' Both IsPrint values are recomputed here, replacing those copied from
-                            ' BwPrint and ColorPrint. ColorPrint.IsPrint is True on every path.
+                            ' BwPrint and ColorPrint. ColorPrint.IsPrint is True only when one of
+                            ' Print, PrintSend or Copy is "All".
                             ' BwPrint.IsPrint is False only when none of Print, PrintSend or Copy
                             ' is "All" or "BlackOnly". For example, all three "Off" give Color
-                            ' True and Bw False.
+                            ' False and Bw False.
                             If (.EnablePrint2 = "All" OrElse .EnablePrintSend2 = "All" OrElse .EnableCopy2 = "All") Then
                                 dest.PublicUserSetting.ColorPrint.IsPrint = True
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
                             ElseIf (.EnablePrint2 = "BlackOnly" OrElse .EnablePrintSend2 = "BlackOnly" OrElse .EnableCopy2 = "BlackOnly") Then
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
                             Else
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = False
                             End If
                             ' This replaces the copied ColorSend value. Sending counts as disabled
