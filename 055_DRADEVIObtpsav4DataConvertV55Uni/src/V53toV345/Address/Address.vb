@@ -40,7 +40,7 @@ Namespace V53toV345.Address
             Dim moveCount As Integer = 0
 
             'update行のインデックスを保持
-            If intStartIndex < (destList.Count - 1) Then
+            If intStartIndex <= (destList.Count - 1) Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
                         Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -68,6 +68,7 @@ Namespace V53toV345.Address
                                     ' EditFlag is then replaced by the mapped source flag.
                                     ConvertItem(targetObj, destList(indexs(moveCount)))
                                     moveCount = moveCount + 1
+                                    If moveCount >= updateCount Then Exit For
                                 End If
                         End Select
                     Next
