@@ -62,10 +62,10 @@ Namespace V53toV41.Address
 
             With destList
 
-                ' Slots are collected only while intStartIndex is below .Count - 1. With 5
-                ' entries, a start index of 3 scans positions 3 and 4, but a start index of 4
-                ' returns 0 without touching destList.
-                If intStartIndex < .Count - 1 Then
+                ' Slots are collected only while intStartIndex is at most .Count - 1. With 5
+                ' entries, a start index of 3 scans positions 3 and 4, and a start index of 4
+                ' scans position 4 only.
+                If intStartIndex <= .Count - 1 Then
                     'Listに対して変更があったインデックス(Add・Update・Delete)を取得する
                     For i = intStartIndex To .Count - 1
                         ' Only Edit and Delete entries become slots. Every other flag, Add
@@ -95,10 +95,9 @@ Namespace V53toV41.Address
                                      DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                                    ' Eligible sources must not outnumber the slots found, because
-                                    ' one more than indexcount makes indexList(intMoveCount) throw
-                                    ' IndexOutOfRangeException. If there are fewer, the remaining
-                                    ' slots keep their old contents.
+                                    ' Eligible sources beyond the slots found are not copied. If
+                                    ' there are fewer, the remaining slots keep their old contents.
+                                    If intMoveCount >= indexcount Then Exit For
                                     If IsEnableSendMode(source) Then
                                         ' The slot entry is not Nothing, so ConvertItem writes
                                         ' into it instead of creating a new entry, and its
