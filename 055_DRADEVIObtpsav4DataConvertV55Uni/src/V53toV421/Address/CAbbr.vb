@@ -37,7 +37,7 @@ Namespace V53toV421.Address
             With destList
 
                 'Check destList
-                If intStartIndex >= .Count - 1 Then
+                If intStartIndex >= .Count Then
                     Exit Function
                 End If
 
@@ -60,10 +60,11 @@ Namespace V53toV421.Address
 
                         ' Each source entry flagged None, Add or Update that passes
                         ' IsEnableSendMode takes the next slot in order. Entries with other flags
-                        ' or skipped send modes take none. If there are more such entries than
-                        ' slots, arrAddress(j) throws IndexOutOfRangeException.
+                        ' or skipped send modes take none. Such entries beyond the k slots are
+                        ' not copied.
                         Select Case objAbbr.EditFlag
                             Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If j >= k Then Exit For
                                 If IsEnableSendMode(objAbbr) Then
                                     ' The existing destination entry is passed in, so ConvertItem
                                     ' fills it in place and its return value is not needed.
@@ -218,8 +219,8 @@ Namespace V53toV421.Address
                         With .CommLine
                             .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
-                            ' Sources on Line3 or Line4 also get "None" written to CommLine, while
-                            ' Line keeps the source value. Line must not be Nothing here, or
+                            ' Sources on Line3 or Line4 get "None" written to CommLine, which turns
+                            ' Auto on and sets Line to "None". Line must not be Nothing here, or
                             ' Equals throws.
                             If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") _
                             OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
