@@ -44,9 +44,8 @@ Public Class CAbbr
 
         Dim j As Integer = 0
         With destList
-            ' Returns 0 without writing when intStartIndex is at or past Count - 1, so a start on
-            ' the last entry also writes nothing.
-            If (intStartIndex >= (.Count - 1)) Then
+            ' Returns 0 without writing when intStartIndex is at or past Count.
+            If (intStartIndex >= .Count) Then
                 Return 0
             End If
 
@@ -70,6 +69,9 @@ Public Class CAbbr
             End If
 
             For Each c As BaseV55.Device.Address.CAbbr In sourceList
+                If (j >= count) Then
+                    Exit For
+                End If
                 ' Source entries with any other edit flag are passed over and take no slot.
                 Select Case c.EditFlag
                     Case BaseV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
