@@ -57,10 +57,10 @@ Namespace V53toV51.Address
 
             'intStartIndex以降の分をNEWItemコレクションから抽出する
             With destList
-                ' The slot scan only runs when intStartIndex is below Count - 1. Otherwise nothing
-                ' is overwritten and 0 is returned; for example, Count = 5 and intStartIndex = 4
+                ' The slot scan only runs when intStartIndex is below Count. Otherwise nothing
+                ' is overwritten and 0 is returned; for example, Count = 5 and intStartIndex = 5
                 ' gives 0.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         ' Only destination items marked Create or Update are collected as slots to
                         ' overwrite, and their indices are kept in list order.
@@ -81,8 +81,7 @@ Namespace V53toV51.Address
                     If 0 < intCount Then
                         ' Source entries are paired with slots by position: the nth qualifying
                         ' source entry overwrites the item at arDestIndex(n). Qualifying source
-                        ' entries must not outnumber intCount, or arDestIndex is read past its
-                        ' end.
+                        ' entries beyond intCount are not converted.
                         For Each sourceItem As DataObjectV53.Device.Address.CAbbr In sourceList
                             '新規・削除・不変項目のみコンバート
                             Select Case sourceItem.EditFlag
@@ -99,6 +98,7 @@ Namespace V53toV51.Address
                             If Not IsEnableSendMode(sourceItem) Then
                                 Continue For
                             End If
+                            If intSourceCount >= intCount Then Exit For
                             ' ConvertItem writes into the existing destination item, so fields it
                             ' does not touch keep their previous values.
                             ConvertItem(sourceItem, .Item(arDestIndex(intSourceCount)))
