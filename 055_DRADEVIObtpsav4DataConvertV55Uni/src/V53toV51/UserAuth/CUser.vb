@@ -41,10 +41,10 @@ Public Class CUser
         'AddItemのみ移行対象とする
         '移行先ListよりもMax User Number(Startindex)が大きいItemのみ対象とする
         With destList
-            ' Runs only when at least two slots exist from intStartIndex on. With Count = 10 and
-            ' intStartIndex = 8, slots 8 and 9 are checked; with intStartIndex = 9, nothing is
-            ' copied.
-            If intStartIndex < .Count - 1 Then
+            ' Runs only when at least one slot exists from intStartIndex on. With Count = 10 and
+            ' intStartIndex = 8, slots 8 and 9 are checked; with intStartIndex = 9, only slot 9 is
+            ' checked.
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified _
@@ -65,6 +65,7 @@ Public Class CUser
                             Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified _
                                  , DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified _
                                  , DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If idx2 >= cnt Then Exit For
                                 ' The user is written into the existing slot object, so the slot
                                 ' keeps its place in destList and only its content changes.
                                 ConvertItem(sourceItem, .Item(idx(idx2)), oAppOption)
