@@ -48,10 +48,10 @@ Public Class CAbbr
         Dim movePoint() As Integer = Nothing
         Dim moveCount As Integer = 0
 
-        ' Returns 0 when intStartIndex is at or past the last destination index. At least two
-        ' destination entries must lie from intStartIndex onwards; with 5 entries, a start of 4 or
+        ' Returns 0 when intStartIndex is past the last destination index. At least one
+        ' destination entry must lie from intStartIndex onwards; with 5 entries, a start of 5 or
         ' more returns 0.
-        If intStartIndex >= (destList.Count - 1) Then
+        If intStartIndex > (destList.Count - 1) Then
             Return 0
         End If
 
@@ -79,8 +79,8 @@ Public Class CAbbr
         Dim intDestlIndex As Integer = 0
 
         ' Source entries flagged Add, Update or Delete that have a usable send mode are paired one
-        ' to one, in order, with the recorded slots. There must not be more of them than slots, or
-        ' movePoint(intDestlIndex) goes out of range.
+        ' to one, in order, with the recorded slots. Entries beyond the number of recorded slots
+        ' are not migrated.
         For Each source As DataObjectV53.Device.Address.CAbbr In sourceList
             Select Case source.EditFlag
                 Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -89,6 +89,10 @@ Public Class CAbbr
                     ' SMTP以外は変換対象としない
                     If Not (IsEnableSendMode(source)) Then
                         Continue For
+                    End If
+
+                    If intDestlIndex >= moveCount Then
+                        Exit For
                     End If
 
                     ' データの移行
