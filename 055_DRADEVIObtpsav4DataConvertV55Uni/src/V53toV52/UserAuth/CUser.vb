@@ -42,10 +42,10 @@ Namespace V53toV52.UserAuth
             Dim source As Device.UserAuth.CUserInfo
 
             With destList
-                ' Nothing is copied and 0 is returned unless intStartIndex lies before the last
-                ' index of destList. With 5 entries, a start of 3 scans indexes 3 and 4, while a
-                ' start of 4 copies nothing.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is copied and 0 is returned unless intStartIndex lies within destList.
+                ' With 5 entries, a start of 3 scans indexes 3 and 4, and a start of 4 scans
+                ' index 4.
+                If intStartIndex <= (.Count - 1) Then
                     '情報のコピー先を求めるため、新規のインデックスの位置を求める
                     For intIndex = intStartIndex To .Count - 1
                         '新規はaddのみでよい
@@ -71,9 +71,9 @@ Namespace V53toV52.UserAuth
                             Select Case source.EditFlag
                                 ' Each matching source entry fills the next collected slot in
                                 ' order, so the nth such entry overwrites destList(objPos(n - 1)).
-                                ' There must be at least as many slots as matching source entries,
-                                ' or objPos is indexed past its end.
+                                ' Matching source entries beyond the slots found are not copied.
                                 Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Deleted
+                                    If intCopyCnt >= intDataCount Then Exit For
                                     ConvertItem(source, destList(objPos(intCopyCnt)), oAppOption)
                                     intCopyCnt += 1
                             End Select
