@@ -31,9 +31,9 @@ Public Class CUser
         Dim k As Integer = 0
 
 
-        ' The scan runs only when intStartIndex is below the last index. For example, with Count 5
-        ' and a start of 4 nothing is scanned and 0 is returned.
-        If intStartIndex < destList.Count - 1 Then
+        ' The scan runs only when intStartIndex is at or below the last index. For example, with Count 5
+        ' and a start of 5 nothing is scanned and 0 is returned.
+        If intStartIndex <= destList.Count - 1 Then
             ''変更・追加分を取得
             For i = intStartIndex To destList.Count - 1
                 Select Case destList.Item(i).EditFlag
@@ -56,6 +56,7 @@ Public Class CUser
                 For Each sourceItem As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.CUserInfo In sourceList
                     Select Case sourceItem.EditFlag  'EAdding, ENoEdit, EEditItem
                         Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                            If k >= intAdded Then Exit For
                             ' Pairing is by position: the k-th source record with NoEdit, AddItem
                             ' or EditItem is written into the k-th added or edited destination
                             ' record.
