@@ -43,8 +43,8 @@ Namespace V53toV55.Address
             Dim intIndex() As Integer = Nothing
             Dim intCnter As Integer = 0
             With destList
-                ' Nothing is moved, and 0 is returned, unless intStartIndex is below Count - 1.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved, and 0 is returned, unless intStartIndex is at most Count - 1.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
 
                         ' Only eEdit and eDelete items fall through to be recorded as slots. Every
@@ -68,7 +68,7 @@ Namespace V53toV55.Address
                             Select Case Address.EditFlag
                                 ' Source entries flagged eEdit are never moved.
                                 Case DO_V53_Common.CEnumDefine.EEditFlag.Appended, DO_V53_Common.CEnumDefine.EEditFlag.Deleted, DO_V53_Common.CEnumDefine.EEditFlag.Registered
-                                    If IsEnableSendMode(Address) Then
+                                    If IsEnableSendMode(Address) AndAlso intCnter < intCnt Then
                                         ' The slot is overwritten in place, including its
                                         ' EditFlag, so the slot's former flag does not survive.
                                         ConvertItem(Address, .Item(intIndex(intCnter)))
