@@ -84,10 +84,10 @@ Namespace V53tov511s.Address
             Dim source As DRADEVIO.bt.psa.v4.DataObjectV53.Device.Address.CAbbr
 
             With destList
-                ' The scan runs only when intStartIndex is below the last index of destList;
+                ' The scan runs only when intStartIndex is at or below the last index of destList;
                 ' otherwise nothing is written and 0 is returned. With Count 5 and start 3,
                 ' indices 3 and 4 are scanned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intCount = intStartIndex To .Count - 1
                         ' A slot is a destination entry marked EFTransfer or EFTransferAll. Every
                         ' other destination entry is left untouched.
@@ -108,7 +108,7 @@ Namespace V53tov511s.Address
                                 Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
                                     ' This is the same send-mode filter as CreateCollection, so
                                     ' entries it rejects also use no slot.
-                                    If IsEnableSendMode(source) = True Then
+                                    If IsEnableSendMode(source) = True AndAlso intTotalCount < intAbbrCount Then
                                         ' The nth qualifying source entry goes into the nth slot,
                                         ' in sourceList order. The slot is not Nothing, so
                                         ' ConvertItem fills it instead of creating a new object.
@@ -121,7 +121,7 @@ Namespace V53tov511s.Address
                 End If
             End With
             ' This is the number of slots written, which equals the number of qualifying source
-            ' entries.
+            ' entries up to the number of slots found.
             Return intTotalCount
         End Function
 
