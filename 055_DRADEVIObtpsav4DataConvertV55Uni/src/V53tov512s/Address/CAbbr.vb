@@ -51,9 +51,9 @@ Namespace V53tov512s.Address
             k = 0
             Dim sourceItem As DRADEVIO.bt.psa.v4.DataObjectV53.Device.Address.CAbbr
             With destList
-                ' Nothing changes and 0 is returned unless intStartIndex is below the last index
-                ' of destList.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing changes and 0 is returned unless intStartIndex is at or below the last
+                ' index of destList.
+                If intStartIndex < .Count Then
                     ' Records, in order, the positions from intStartIndex onward whose flag is
                     ' AddEdit or Edit. Only these slots can be overwritten.
                     For i = intStartIndex To .Count - 1
@@ -70,16 +70,15 @@ Namespace V53tov512s.Address
                     ' With no recorded slot, sourceList is never read.
                     If n > 0 Then
                         ' Source entries and slots are paired by order: the k-th qualifying source
-                        ' entry goes into the k-th recorded slot. There must be no more qualifying
-                        ' source entries than recorded slots, since indexList holds only n
-                        ' positions. Source entries flagged AllEdit also qualify, though AllEdit
+                        ' entry goes into the k-th recorded slot. Qualifying source entries beyond the
+                        ' n recorded slots are not written. Source entries flagged AllEdit also qualify, though AllEdit
                         ' is not among the destination flags checked above. Example: slots at 3
                         ' and 5, qualifying sources A then B, gives A into 3, B into 5, and a
                         ' result of 2.
                         For Each sourceItem In sourceList
                             Select Case sourceItem.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
-                                    If IsEnableSendMode(sourceItem) Then
+                                    If IsEnableSendMode(sourceItem) AndAlso k < n Then
                                         ' The item passed here is not Nothing, so ConvertItem
                                         ' fills it instead of creating a new one.
                                         ConvertItem(sourceItem, .Item(indexList(k)))
