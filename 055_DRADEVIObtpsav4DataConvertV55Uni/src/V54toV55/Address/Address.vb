@@ -43,9 +43,8 @@ Namespace V54toV55.Address
 
             ' Writes qualifying source entries into existing destList items whose EditFlag is
             ' CreateNew or DeleteOnDevice, at or after intStartIndex. Slots are used in ascending
-            ' index order, one per qualifying source entry. There must be at least as many such
-            ' slots as qualifying entries. Returns how many slots were written. destList keeps its
-            ' length.
+            ' index order, one per qualifying source entry; qualifying entries beyond the slots are
+            ' not moved. Returns how many slots were written. destList keeps its length.
             Dim i As Integer
             Dim idx() As Integer = Nothing
             Dim sum As Integer = 0
@@ -55,7 +54,7 @@ Namespace V54toV55.Address
             With destList
                 '편집이 필요한것만 추출 
                 'Delete / New 만
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Only the indexes are collected here. Nothing in destList changes until the
                     ' second loop.
                     For i = intStartIndex To .Count - 1
@@ -82,6 +81,7 @@ Namespace V54toV55.Address
 
                 If sum > 0 Then
                     For Each src As V54Address.CAbbr In sourceList
+                        If counter >= sum Then Exit For
                         Select Case src.EditFlag
                             ' Only these source flags take a slot. Entries with any other flag,
                             ' and entries with an unsupported send mode, are passed over without
