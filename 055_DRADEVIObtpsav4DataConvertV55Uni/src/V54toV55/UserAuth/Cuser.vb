@@ -57,9 +57,9 @@ Namespace V54toV55.UserAuth
             Dim nCnt As Integer = 0
             Dim objDest As v4.DataObjectV55.Device.UserAuth.CUserInfoCollection = destList
 
-            ' The scan runs only when intStartIndex is below Count - 1. At least two entries must
+            ' The scan runs only when intStartIndex is at most Count - 1. At least one entry must
             ' therefore lie at or after the start index.
-            If intStartIndex < objDest.Count - 1 Then
+            If intStartIndex <= objDest.Count - 1 Then
                 For i As Integer = intStartIndex To objDest.Count - 1
                     ' Only entries flagged Deleted or Modified become target slots. All other dest
                     ' entries are left untouched.
@@ -89,6 +89,7 @@ Namespace V54toV55.UserAuth
                                 ' AuthCounter are replaced by new objects.
                                 ConvertItem(objSrc, objDest(arrDestIndex(nCnt)), oAppOption, IsMonochrome)
                                 nCnt += 1
+                                If nCnt >= intDestCount Then Exit For
                         End Select
                     Next
                 End If
