@@ -59,7 +59,7 @@ Public Class CAbbr
 
         With destList
             'リスト数が開始インデックスより大きい場合
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 'ソースのアドレス数が移送先のリスト数と等しいか確認する
                 For i = intStartIndex To .Count - 1
                     ' Only slots flagged WriteEnable or UpdateFlag can receive data. Their indices
@@ -86,7 +86,7 @@ Public Class CAbbr
                                 DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' An entry filtered out by send mode uses no slot either, so the
                                 ' next qualifying entry takes that slot.
-                                If IsEnableSendMode(src) Then
+                                If IsEnableSendMode(src) AndAlso prCount < arrayCount Then
                                     ' The existing destination entry is passed in, so ConvertItem
                                     ' overwrites its fields in place instead of adding a new item
                                     ' to destList.
