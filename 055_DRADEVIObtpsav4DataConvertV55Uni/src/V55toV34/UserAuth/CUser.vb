@@ -59,7 +59,7 @@ Public Class CUser
 
         With destList
             '//データベース中の既存情報群より、未作成・未更新の装置を検索する
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     '//未作成・未更新でない装置であれば、次の装置へ
                     Select Case .Item(i).EditFlag
@@ -81,9 +81,8 @@ Public Class CUser
                     '//内容更新
                     Dim oItem As DV55.UserAuth.CUserInfo
                     ' Matching source items fill the collected slots in order, with cnt serving as
-                    ' both the slot index and the return count. No more source items may match
-                    ' than num slots were found, or ar(cnt) is out of range. Slots left over keep
-                    ' their old contents.
+                    ' both the slot index and the return count. Matching source items beyond the
+                    ' num slots found are not copied. Slots left over keep their old contents.
                     For Each oItem In sourceList
                         ' Items with any other flag are skipped and use no slot.
                         Select Case oItem.EditFlag
@@ -93,6 +92,7 @@ Public Class CUser
                                 DV55Common.CEnumDefine.EEditFlag.Modified
 
                                 '//要素更新
+                                If cnt >= num Then Exit For
                                 ConvertItem(oItem, .Item(ar(cnt)), oAppOption)
 
                                 '//戻り値用の件数カウント
