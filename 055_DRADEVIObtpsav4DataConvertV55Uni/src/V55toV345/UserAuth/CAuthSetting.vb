@@ -225,12 +225,12 @@ Namespace V55toV345.UserAuth
 
 								' 白黒のみ利用できる(カラーは利用できない)
 							ElseIf (.EnablePrint2 = "BlackOnly") OrElse (.EnablePrintSend2 = "BlackOnly") OrElse (.EnableCopy2 = "BlackOnly") Then
-								dest.PublicUserSetting.ColorPrint.IsPrint = True
+								dest.PublicUserSetting.ColorPrint.IsPrint = False
 								dest.PublicUserSetting.BwPrint.IsPrint = True
 
 								' そもそも利用できる機能がない(白黒、カラーともに利用できない)
 							Else
-								dest.PublicUserSetting.ColorPrint.IsPrint = True
+								dest.PublicUserSetting.ColorPrint.IsPrint = False
 								dest.PublicUserSetting.BwPrint.IsPrint = False
 							End If
 							' プリントスキャン関連
