@@ -50,9 +50,9 @@ Namespace V55toV345.UserAuth
             matchCount = 0
             Dim sourceMatchCount As Integer = 0
             With destList
-                ' When intStartIndex is the last index or beyond, no slot is collected and 0 is
+                ' When intStartIndex is beyond the last index, no slot is collected and 0 is
                 ' returned without converting anything.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
@@ -68,9 +68,9 @@ Namespace V55toV345.UserAuth
                             Select Case sourceItem.EditFlag
                                 Case SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Registered
                                     ' The n-th qualifying source item is written over the n-th
-                                    ' collected slot, in list order. The source must not hold more
-                                    ' qualifying items than there are slots, because matchIndex
-                                    ' has only matchCount entries.
+                                    ' collected slot, in list order. Qualifying items beyond the
+                                    ' matchCount slots are not copied.
+                                    If sourceMatchCount >= matchCount Then Exit For
                                     CUser.ConvertItem(sourceItem, .Item(matchIndex(sourceMatchCount)), oAppOption)
                                     sourceMatchCount = sourceMatchCount + 1
                             End Select
