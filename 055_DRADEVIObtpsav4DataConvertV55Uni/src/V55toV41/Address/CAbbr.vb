@@ -56,9 +56,9 @@ Namespace V55toV41.Address
             Dim SrcCAbbr As DRADEVIO.bt.psa.v4.DataObjectV55.Device.Address.CAbbr
 
             With destList
-                ' If intStartIndex is at or past the last index of destList, nothing is written
+                ' If intStartIndex is past the last index of destList, nothing is written
                 ' and 0 is returned.
-                If intStartIndex >= .Count - 1 Then
+                If intStartIndex > .Count - 1 Then
                     Return intIndex
                 End If
                 ' Collects, in ascending order, the indexes of destList items from intStartIndex
@@ -96,6 +96,10 @@ Namespace V55toV41.Address
                         ' entries use up no destination slot.
                         If Not IsEnableSendMode(SrcCAbbr) Then
                             Continue For
+                        End If
+
+                        If intIndex >= i Then
+                            Exit For
                         End If
 
                         ' An existing item is passed, so its fields are overwritten in place
