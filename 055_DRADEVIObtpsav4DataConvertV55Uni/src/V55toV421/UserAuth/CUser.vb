@@ -45,7 +45,7 @@ Public Class CUser
 		Dim intCount As Integer = 0
 
 		' 移動可能ボタン押下時に使用
-		If (intStartIndex < (destList.Count - 1)) = True Then
+		If (intStartIndex <= (destList.Count - 1)) = True Then
 
 			' Position from intStartIndex to last
 			For intPosition = intStartIndex To (destList.Count - 1)
@@ -78,6 +78,7 @@ Public Class CUser
 							' Each written source item fills the next collected row in order. For
 							' example, with targets {3, 5, 6}, the first written item goes to row
 							' 3 and the second to row 5.
+							If intCount >= intTargetCount Then Exit For
 							ConvertItem(sourceListItem, destList(intTargetRow(intCount)), oAppOption)
 							intCount += 1
 						Case Else
