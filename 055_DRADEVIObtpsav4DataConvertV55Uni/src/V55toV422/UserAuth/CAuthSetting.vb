@@ -242,17 +242,17 @@ Namespace V55toV422.UserAuth
                             ElseIf .EnablePrint2 = "BlackOnly" OrElse
                             .EnablePrintSend2 = "BlackOnly" OrElse
                             .EnableCopy2 = "BlackOnly" Then
-                                ' Reached when none is "All" but at least one is "BlackOnly". The
-                                ' result is the same as for "All".
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                ' Reached when none is "All" but at least one is "BlackOnly". Only
+                                ' black-and-white printing is allowed.
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
                             Else
                                 ' Reached only when none of the three is "All" or "BlackOnly", for
-                                ' example when all are "Off". Colour printing stays allowed and
-                                ' black-and-white is turned off. By contrast, Print2 "Off",
+                                ' example when all are "Off". Colour and black-and-white printing
+                                ' are both turned off. By contrast, Print2 "Off",
                                 ' PrintSend2 "BlackOnly" and Copy2 "Off" take the branch above and
-                                ' allow both.
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                ' allow black-and-white only.
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = False
                             End If
 
