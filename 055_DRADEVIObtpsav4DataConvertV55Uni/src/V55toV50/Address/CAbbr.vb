@@ -37,8 +37,8 @@ Public Class CAbbr
         Dim intRelationList() As Integer = Nothing
         intParent = 0
         Dim index As Integer = 0
-        ' When intStartIndex is the last index or beyond, nothing is rewritten and 0 is returned.
-        If intStartIndex < destList.Count - 1 Then
+        ' When intStartIndex is beyond the last index, nothing is rewritten and 0 is returned.
+        If intStartIndex < destList.Count Then
             ' Collect the positions of UPDATE or DELETE entries as the slots to reuse, in order.
             ' For example, flags NO_CHANGE, UPDATE, ADD, DELETE at positions 2 to 5 with
             ' intStartIndex 2 give slots {3, 5}.
@@ -63,8 +63,8 @@ Public Class CAbbr
                             '送信モードが対象の時
                             If IsEnableSendMode(source) = True Then
                                 ' The existing object in that slot is overwritten in place.
-                                ' Eligible sources must not outnumber the collected slots, because
-                                ' index is not checked against intRelationList.
+                                ' Eligible sources beyond the collected slots are not moved.
+                                If index >= intParent Then Exit For
                                 ConvertItem(source, destList(intRelationList(index)))
                                 '設定を戻す
                                 index = index + 1
