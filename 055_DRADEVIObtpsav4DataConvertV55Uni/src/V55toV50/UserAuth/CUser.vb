@@ -51,9 +51,9 @@ Public Class CUser
         Dim intDestID As Integer = 0
 
         With destList
-            ' Returns 0 without writing anything when the start index is at or past the last
+            ' Returns 0 without writing anything when the start index is past the last
             ' entry.
-            If intStartIndex >= .Count - 1 Then Return intDestID
+            If intStartIndex > .Count - 1 Then Return intDestID
 
             '編集可能なデータの位置を把握する
             For i = intStartIndex To .Count - 1
@@ -80,8 +80,9 @@ Public Class CUser
                          DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         ' Each source entry with edit flag None, Add or Modify takes the next
-                        ' editable slot in order. Source entries with any other flag are skipped
-                        ' and take no slot.
+                        ' editable slot in order, until the slots run out. Source entries with any
+                        ' other flag are skipped and take no slot.
+                        If intDestID >= intCount Then Exit For
                         ConvertItem(sourceItem, .Item(arrDestIndex(intDestID)), oAppOption)
                         intDestID = intDestID + 1
 
