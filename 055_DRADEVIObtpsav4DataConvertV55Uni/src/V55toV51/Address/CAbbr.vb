@@ -45,10 +45,10 @@ Namespace V55toV51.Address
             Dim intMoveCount As Integer = 0
 
             With destList
-                ' When intStartIndex is Count - 1 or higher, nothing is scanned and 0 is returned
-                ' without touching destList. For example, with 10 entries, start index 8 scans
-                ' slots 8 and 9, while start index 9 scans none.
-                If intStartIndex < .Count - 1 Then
+                ' When intStartIndex is Count or higher, nothing is scanned and 0 is returned
+                ' without touching destList. For example, with 10 entries, start index 9 scans
+                ' slot 9, while start index 10 scans none.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' Only slots flagged Delete or Blank are reused. Slots holding live
                         ' entries are never overwritten.
@@ -66,6 +66,7 @@ Namespace V55toV51.Address
                     ' When no free slot exists, sourceList is not read at all.
                     If intCount > 0 Then
                         For Each source As DRADEVIO.bt.psa.v4.DataObjectV55.Device.Address.CAbbr In sourceList
+                            If intMoveCount >= intCount Then Exit For
                             ' Source entries flagged Delete or Blank are not moved. Only Normal,
                             ' Add and Change entries are.
                             Select Case source.EditFlag
