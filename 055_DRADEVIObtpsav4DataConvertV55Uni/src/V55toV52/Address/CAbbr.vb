@@ -46,9 +46,9 @@ Namespace V55toV52.Address
             Dim changeCount As Integer = 0
 
             With destList
-                ' Nothing is merged and 0 is returned when intStartIndex is at or after the last
-                ' position of destList.
-                If (intStartIndex >= .Count - 1) Then Return 0
+                ' Nothing is merged and 0 is returned when intStartIndex is at or after the end
+                ' of destList.
+                If (intStartIndex >= .Count) Then Return 0
 
                 '変更履歴のindexをリストアップする
                 For index = intStartIndex To .Count - 1
@@ -72,8 +72,8 @@ Namespace V55toV52.Address
                 If changeCount <= 0 Then Return 0
 
                 ' Source entries fill the changed slots in order, so the n-th accepted entry
-                ' overwrites the n-th changed slot. Accepted entries must not outnumber changed
-                ' slots, or changeIndex(count) goes out of range.
+                ' overwrites the n-th changed slot. Accepted entries beyond the changed slots
+                ' are not merged.
                 For Each target As DRADEVIO.bt.psa.v4.DataObjectV55.Device.Address.CAbbr In sourceList
                     ' Only dataNoUpdate, dataUpdate and delete entries are taken. Any other flag
                     ' is skipped without using a slot.
@@ -90,6 +90,7 @@ Namespace V55toV52.Address
                     ' The existing entry is filled in place. Fields that ConvertItem does not set
                     ' keep their V52 values, while its EditFlag is replaced by the mapped source
                     ' flag.
+                    If count >= changeCount Then Exit For
                     ConvertItem(target, .Item(changeIndex(count)))
                     count += 1
                 Next
