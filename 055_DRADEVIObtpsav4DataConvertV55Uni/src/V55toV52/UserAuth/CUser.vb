@@ -45,9 +45,9 @@ Public Class CUser
         Dim i As Integer
 
         With destList
-            ' Work is done only when at least two destination entries lie at or after
+            ' Work is done only when at least one destination entry lies at or after
             ' intStartIndex; otherwise nothing is converted and 0 is returned.
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex < .Count Then
                 'EditFlagがModifyのもの
                 For i = intStartIndex To .Count - 1
                     ' Collects, in ascending order, the indexes of destination entries flagged
@@ -64,9 +64,8 @@ Public Class CUser
                 If intEditFlagIndexCount > 0 Then
                     'コレクション内の全てのデータ
                     For Each Item As CUserInfo In sourceList
-                        ' Callers must keep the number of Add, Modify and Delete source entries
-                        ' within the collected slots, or reading the index array past its end
-                        ' throws IndexOutOfRangeException.
+                        ' Add, Modify and Delete source entries beyond the collected slots are
+                        ' not written.
                         Select Case Item.EditFlag
                             Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Deleted
                                 ' The n-th source entry flagged Add, Modify or Delete overwrites
@@ -75,6 +74,7 @@ Public Class CUser
                                 ' None, Add, Modify, Delete, None with intStartIndex 2 give slots
                                 ' 2 and 4; source flags None, Add, Delete then write Add into 2
                                 ' and Delete into 4, and 2 is returned.
+                                If intEditFlagCount >= intEditFlagIndexCount Then Exit For
                                 ConvertItem(Item, .Item(EditFlagIndexList(intEditFlagCount)), oAppOption)
                                 intEditFlagCount += 1
                         End Select
