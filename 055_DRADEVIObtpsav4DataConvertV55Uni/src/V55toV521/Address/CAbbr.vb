@@ -53,7 +53,7 @@ Namespace V55toV521.Address
 			Dim intDestCount As Integer = 0
 
 			' 存在確認
-			If intStartIndex < destList.Count - 1 Then
+			If intStartIndex <= destList.Count - 1 Then
 				For iCnt = intStartIndex To destList.Count - 1
 					' 編集フラグの確認
 					Select Case destList.Item(iCnt).EditFlag
@@ -78,9 +78,9 @@ Namespace V55toV521.Address
 									' Slots are filled in source order: with the example, two
 									' qualifying sources land in 3 and 5 and 2 is returned. The
 									' slot object is changed in place, so fields ConvertItem does
-									' not set keep the slot's old values. Qualifying sources must
-									' not outnumber iMod, or iListNo(intDestCount) throws
-									' IndexOutOfRangeException.
+									' not set keep the slot's old values. Qualifying sources
+									' beyond iMod free slots are not written.
+									If intDestCount >= iMod Then Exit For
 									ConvertItem(source, destList.Item(iListNo(intDestCount)))
 									intDestCount += 1
 								End If
