@@ -58,7 +58,7 @@ Namespace V55toV521.UserAuth
             intArrEditIndex = 0
 
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
 
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
@@ -80,6 +80,7 @@ Namespace V55toV521.UserAuth
                                 Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                      DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If intArrEditIndex >= intCount Then Exit For
                                     ConvertItem(item, .Item(arrEditIndex(intArrEditIndex)), oAppOption)
                                     intArrEditIndex += 1
                             End Select
