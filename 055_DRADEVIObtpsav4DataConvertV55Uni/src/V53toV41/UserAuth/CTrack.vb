@@ -51,7 +51,7 @@ Public Class CTrack
 
         Dim intTargetCount As Integer = 0       'コピー対象データの件数保持変数
 
-        '始点となるindexがコレクションの最後尾でなければ
+        '始点となるindexがコレクションの範囲内であれば
         If intStartIndex <= destList.Count - 1 Then
             '配列にこれから設定を反映させる項目のdestListが持つindexを代入する
             '配列の要素数をコピー対象のデータ数だけ確保する
