@@ -40,8 +40,8 @@ Namespace V53toV55.UserAuth
                                     ByVal oAppOption As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption.CAppOption, ByVal IsMonochrome As Boolean) As Integer
 
             ' Converts sources into existing destination items instead of adding new ones. Nothing
-            ' is done unless intStartIndex is below the last index of destList. For example, with
-            ' Count 5, a start of 3 proceeds but a start of 4 returns 0.
+            ' is done unless intStartIndex is at or below the last index of destList. For example,
+            ' with Count 5, a start of 4 proceeds but a start of 5 returns 0.
             Dim intIndex As Integer
             Dim oEnableIndexes As Integer() = Nothing
             Dim intEnableIndex As Integer = 0
@@ -50,8 +50,8 @@ Namespace V53toV55.UserAuth
             Dim oSource As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.CUserInfo
             Dim oDest As DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CUserInfoCollection = destList
 
-            '元々のリスト数-1 より現在のインデックスが小さければ進む(*-1は指数なのでCount = 1から0始まり)
-            If intStartIndex < (oDest.Count - 1) Then
+            '元々のリスト数-1 以下なら進む(*-1は指数なのでCount = 1から0始まり)
+            If intStartIndex <= (oDest.Count - 1) Then
 
                 '適用用配列を作成
                 For intIndex = intStartIndex To (oDest.Count - 1)
@@ -83,9 +83,9 @@ Namespace V53toV55.UserAuth
                                 , DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered _
                                 , DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Sources are paired with target slots in order, so the Nth
-                                ' qualifying source fills the Nth Add or Edit slot. There must be
-                                ' at least as many slots as qualifying sources, or the index goes
-                                ' past the end of oEnableIndexes.
+                                ' qualifying source fills the Nth Add or Edit slot; qualifying
+                                ' sources beyond the slots are left.
+                                If intSourceIndex >= intEnableIndex Then Exit For
                                 ConvertItem(oSource, oDest(oEnableIndexes(intSourceIndex)), oAppOption, IsMonochrome)
                                 intSourceIndex += 1 ' 次のソースを適用対象へ
                             Case Else
