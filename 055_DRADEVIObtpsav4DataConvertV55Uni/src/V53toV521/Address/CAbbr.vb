@@ -38,9 +38,9 @@ Namespace V53toV521.Address
             Dim intIndex As Integer = 0
             Dim intRet As Integer = 0
 
-            ' Runs only when at least two destination entries lie at or after intStartIndex.
+            ' Runs only when at least one destination entry lies at or after intStartIndex.
             ' Otherwise nothing is written and 0 is returned.
-            If intStartIndex < (destList.Count - 1) Then
+            If intStartIndex <= (destList.Count - 1) Then
                 ' コレクションの有効なデータのインデックスを取得する.
                 For i = intStartIndex To destList.Count - 1
                     With destList.Item(i)
@@ -67,10 +67,9 @@ Namespace V53toV521.Address
                         ' format cannot hold, take no slot.
                         Select Case item.EditFlag
                             Case 0, 1, 3    '新規, Add, Delete
-                                If (IsEnableSendMode(item)) Then
-                                    ' Each qualifying source entry takes the next slot in order,
-                                    ' so the qualifying entries must not outnumber the slots
-                                    ' collected.
+                                If (IsEnableSendMode(item)) AndAlso intRet < intIndex Then
+                                    ' Each qualifying source entry takes the next slot in order;
+                                    ' entries past the last slot collected are left out.
                                     ConvertItem(item, destList.Item(intDestIndexList(intRet)))
                                     intRet += 1
                                 End If
