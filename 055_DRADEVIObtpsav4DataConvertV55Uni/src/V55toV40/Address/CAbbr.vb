@@ -63,9 +63,9 @@ Public Class CAbbr
         Dim intRet As Integer = 0
 
         With destList
-            ' Nothing is scanned unless intStartIndex is below Count - 1. With Count 5, a start of
-            ' 4 or more returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is scanned unless intStartIndex is at most Count - 1. With Count 5, a start
+            ' of 5 or more returns 0.
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -88,9 +88,9 @@ Public Class CAbbr
                                 If IsEnableSendMode(source) Then
                                     ' The slot is not Nothing, so ConvertItem updates that
                                     ' existing entry in place instead of creating one. Each
-                                    ' qualifying source takes the next slot, so there must be at
-                                    ' least as many slots as qualifying sources. One source more
-                                    ' than the slots raises IndexOutOfRangeException.
+                                    ' qualifying source takes the next slot; qualifying sources
+                                    ' beyond the slots are not moved.
+                                    If intRet >= key Then Exit For
                                     ConvertItem(source, .Item(arrIndex(intRet)))
                                     intRet += 1
                                 End If

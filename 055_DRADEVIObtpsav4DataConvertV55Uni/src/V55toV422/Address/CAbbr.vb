@@ -52,7 +52,7 @@ Namespace V55toV422.Address
             Dim destCheckCnt As Integer = 0
 
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Only entries from intStartIndex to the end are scanned, so earlier entries
                     ' are never updated here.
                     For intCnt = intStartIndex To .Count - 1
@@ -77,9 +77,8 @@ Namespace V55toV422.Address
                         ' Pairing is by position: the nth qualifying source item is written onto
                         ' the nth flagged destination entry. For example, if entries 5 and 7 are
                         ' the flagged ones from start 5, the first qualifying source item updates
-                        ' entry 5 and the second updates entry 7. Each qualifying source item
-                        ' needs a flagged slot, and one more than the slots collected reads past
-                        ' the end of intDestIndex and throws.
+                        ' entry 5 and the second updates entry 7. Qualifying source items beyond
+                        ' the slots collected are not written.
                         For Each item As DataObjectV55.Device.Address.CAbbr In sourceList
 
                             '追加＆削除は対象外
@@ -97,6 +96,7 @@ Namespace V55toV422.Address
                                         ' The destination entry already exists, so ConvertItem
                                         ' overwrites its fields in place instead of creating a new
                                         ' object.
+                                        If destCheckCnt >= i Then Exit For
                                         ConvertItem(item, destList(intDestIndex(destCheckCnt)))
                                         destCheckCnt += 1
                                     End If

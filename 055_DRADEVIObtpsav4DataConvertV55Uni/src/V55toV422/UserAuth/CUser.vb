@@ -45,10 +45,10 @@ Namespace V55toV422.UserAuth
 
 
             With destList
-                ' The slot scan runs only when intStartIndex is below Count - 1. For example, with
+                ' The slot scan runs only when intStartIndex is at most Count - 1. For example, with
                 ' Count = 5 and intStartIndex = 1, indexes 1 to 4 are scanned. With intStartIndex
-                ' = 4, nothing is done.
-                If intStartIndex < .Count - 1 Then
+                ' = 5, nothing is done.
+                If intStartIndex <= .Count - 1 Then
                     For lngLoop1 = intStartIndex To .Count - 1
                         ' Resend and Add have empty branches that fall through, so their indexes
                         ' are recorded as writable slots. Every other flag skips the entry.
@@ -68,10 +68,11 @@ Skip1:
 
                         For Each tempUserInfo In sourceList
                             ' Only NoneEdit, Add and Modify source entries are written, each into
-                            ' the next recorded slot in order. Other entries do not consume a
-                            ' slot.
+                            ' the next recorded slot in order, until the slots run out. Other
+                            ' entries do not consume a slot.
                             Select Case tempUserInfo.EditFlag
                                 Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If inti >= intCount Then Exit For
                                     ConvertItem(tempUserInfo, .Item(arIndexList(inti)), oAppOption)
                                     inti = inti + 1
                             End Select

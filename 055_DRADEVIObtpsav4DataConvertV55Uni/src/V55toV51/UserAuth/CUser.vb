@@ -40,9 +40,9 @@ Public Class CUser
     Dim aIntEditIndex() As Integer = Nothing
     iEditCount = 0
     i3 = 0
-    ' Nothing is moved unless intStartIndex is below the last index of destList; the function then
-    ' returns 0.
-    If intStartIndex < destList.Count - 1 Then
+    ' Nothing is moved unless intStartIndex is at most the last index of destList; the function
+    ' then returns 0.
+    If intStartIndex <= destList.Count - 1 Then
 
       For i1 = intStartIndex To destList.Count - 1
         Select Case destList.Item(i1).EditFlag
@@ -64,7 +64,8 @@ Public Class CUser
             Case V55Common.CEnumDefine.EEditFlag.Registered, V55Common.CEnumDefine.EEditFlag.Modified, V55Common.CEnumDefine.EEditFlag.Deleted
               ' The n-th source item flagged eNothing, eUpdate or eDelete is written into the n-th
               ' collected destination slot, in list order; source items with any other flag take
-              ' no slot.
+              ' no slot. Such items beyond the collected slots are not written.
+              If i3 >= iEditCount Then Exit For
               ConvertItem(oItem2, destList.Item(aIntEditIndex(i3)), oAppOption)
               i3 += 1
           End Select

@@ -62,9 +62,9 @@ Namespace V55toV53.Address
             '書き込み先のコレクションをポインタに代入(※速度向上検証)
             With destList
 
-                ' When intStartIndex is at or past Count - 1, nothing is written and 0 is
-                ' returned. With Count 5 this means starts of 4 or more.
-                If (intStartIndex < (.Count - 1)) Then
+                ' When intStartIndex is past Count - 1, nothing is written and 0 is
+                ' returned. With Count 5 this means starts of 5 or more.
+                If (intStartIndex <= (.Count - 1)) Then
 
                     'DB中、自宅フラグが自動かつユーザー設定済みのレコードのみを配列に入れます。
                     For i = intStartIndex To (.Count - 1)
@@ -95,6 +95,7 @@ Namespace V55toV53.Address
 
                                     '送信モードに対応する相手先のみコレクションに追加します。
                                     If (IsEnableSendMode(sourceItem)) Then
+                                        If j >= count Then Exit For
                                         '戻り値のカウンタをインクリメントします。
                                         ConvertItem(sourceItem, .Item(arrTarget(j)))
                                         ' j advances only after a write, so it is both the next

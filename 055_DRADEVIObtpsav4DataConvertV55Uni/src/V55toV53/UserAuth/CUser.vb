@@ -49,9 +49,9 @@ Namespace V55toV53.UserAuth
 
             '処理対象のインデックス列を取得
             With destList
-                ' Indices are gathered only when intStartIndex is below Count - 1. If it is the
-                ' last index or beyond, nothing is converted and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Indices are gathered only when intStartIndex is at most Count - 1. If it is
+                ' beyond the last index, nothing is converted and 0 is returned.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified _
@@ -68,9 +68,8 @@ Namespace V55toV53.UserAuth
                     If j > 0 Then
                         ' Source items whose EditFlag is NoEdit, Create or Updated are paired by
                         ' position with the collected destination indices. The nth such source
-                        ' item is written into the nth Update/Updated destination entry. There
-                        ' must be no more of these source items than collected indices, or
-                        ' indexList(counter) runs past the array end.
+                        ' item is written into the nth Update/Updated destination entry. Such
+                        ' source items beyond the collected indices are not written.
                         For Each Item As DataObjectV55.Device.UserAuth.CUserInfo In sourceList
 
                             Select Case Item.EditFlag
@@ -79,6 +78,7 @@ Namespace V55toV53.UserAuth
                                         , DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     'データがあった
+                                    If counter >= j Then Exit For
                                     CUser.ConvertItem(Item, destList.Item(indexList(counter)), oAppOption)
 
                                     counter += 1

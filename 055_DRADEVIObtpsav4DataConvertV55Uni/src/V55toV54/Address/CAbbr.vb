@@ -51,7 +51,7 @@ Namespace V55toV54.Address
             intMoveCnt = 0
             intEditCnt = 0
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intCnt = intStartIndex To .Count - 1
                         Select Case .Item(intCnt).EditFlag
                             Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -69,13 +69,14 @@ Namespace V55toV54.Address
                     If intMoveCnt > 0 Then
                         ' Sources are paired with targets by position: the first qualifying source
                         ' overwrites slot intEditTargetList(0), the next overwrites slot (1), and
-                        ' so on. Sources flagged Add are never written here. The number of
-                        ' qualifying sources must not exceed the number of collected slots.
+                        ' so on. Sources flagged Add are never written here. Qualifying sources
+                        ' beyond the collected slots are not written.
                         For Each source As DataObjectV55.Device.Address.CAbbr In sourceList
                             Select Case source.EditFlag
                                 Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Deleted
                                     'SendModeがSDのみ：送信不能 対象外
                                     If Not IsEnableSendMode(source) Then Continue For
+                                    If intEditCnt >= intMoveCnt Then Exit For
                                     'ベース項目 複数
                                     ConvertItem(source, .Item(intEditTargetList(intEditCnt)))
                                     ' The counter advances only when an entry is written, so

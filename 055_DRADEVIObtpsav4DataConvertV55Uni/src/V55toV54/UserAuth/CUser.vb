@@ -51,9 +51,9 @@ Public Class CUser
 		Dim intMoveCount As Integer = 0
 		Dim intRetMoveCount As Integer = 0
 
-		' Returns 0 without moving anything when the start index is at or past the last
+		' Returns 0 without moving anything when the start index is past the last
 		' destination item.
-		If intStartIndex >= destList.Count - 1 Then
+		If intStartIndex > destList.Count - 1 Then
 			Return intRetMoveCount
 		End If
 
@@ -87,6 +87,7 @@ Public Class CUser
 					Case KOMSIDefine.EEditFlag.Registered _
 					, KOMSIDefine.EEditFlag.Appended _
 					, KOMSIDefine.EEditFlag.Modified
+						If intMoveCount >= intCount Then Exit For
 						ConvertItem(oObj, .Item(arrIndex(intMoveCount)), oAppOption)
 						intMoveCount += 1
 				End Select
