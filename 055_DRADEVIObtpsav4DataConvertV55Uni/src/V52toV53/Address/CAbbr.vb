@@ -82,6 +82,7 @@ Public Class CAbbr
                             Case EEditFlag.Appended, EEditFlag.Modified, EEditFlag.Deleted
                                 ' 送信モードが有効かチェック
                                 If IsEnableSendMode(source) = True Then
+                                    If intJ >= intArraySize Then Exit For
                                     ' A non-Nothing dest makes ConvertItem fill the existing
                                     ' destination object in place instead of creating a new one.
                                     CAbbr.ConvertItem(source, .Item(aryEditIndex(intJ)))
