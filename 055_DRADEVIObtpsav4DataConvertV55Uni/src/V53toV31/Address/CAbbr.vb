@@ -45,9 +45,8 @@ Public Class CAbbr
         Dim intCountEdit As Integer = 0
 
         With destList
-            ' The comparison is strict, so when intStartIndex is at or past the last index no slot
-            ' is scanned and 0 is returned.
-            If (intStartIndex < (.Count - 1)) Then
+            ' When intStartIndex is past the last index no slot is scanned and 0 is returned.
+            If (intStartIndex <= (.Count - 1)) Then
                 For intLoopIndex = intStartIndex To (.Count - 1)
                     ' Only Delete and Reset slots count as free. Any other flag means the slot
                     ' holds data that must stay.
@@ -71,6 +70,7 @@ Public Class CAbbr
                 ' With no free slot the source list is never read, so 0 comes back.
                 If 0 < intMaxEditCount Then
                     For Each sourceItem As V53.Device.Address.CAbbr In sourceList
+                        If intCountEdit >= intMaxEditCount Then Exit For
 
                         ' There is no Case Else, so source entries with any flag other than None,
                         ' Add or Update fill no slot.
