@@ -52,8 +52,8 @@ Public Class CAbbr
 
         With destList
             ' Only V32 entries from intStartIndex onward are reused. When intStartIndex is not
-            ' below Count - 1, nothing is written and 0 is returned.
-            If (intStartIndex < .Count - 1) Then
+            ' below Count, nothing is written and 0 is returned.
+            If (intStartIndex < .Count) Then
                 i = 0
                 Dim j As Integer = intStartIndex
                 For i = j To .Count - 1
@@ -77,10 +77,11 @@ Public Class CAbbr
                         ' Source entries that are Added, Deleted or Modified and pass the
                         ' send-mode check take the collected slots in order. In the example above,
                         ' the first goes to index 1 and the second to index 3. Each one consumes a
-                        ' slot, so qualifying sources must not outnumber intCount.
+                        ' slot; qualifying sources beyond intCount are not copied.
                         Select Case source.EditFlag
                             Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted, v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '废除宛先不登録
+                                If currentV32AbbrIndex >= intCount Then Exit For
                                 If IsEnableSendMode(source) Then
                                     ' The existing V32 entry is overwritten in place, including
                                     ' its EditFlag.
