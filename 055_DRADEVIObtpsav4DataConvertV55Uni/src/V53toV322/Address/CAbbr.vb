@@ -60,7 +60,7 @@ Public Class CAbbr
         Dim intConvertCount As Integer = 0
 
         ' When this test fails, nothing is rewritten and 0 is returned.
-        If intStartIndex < (destList.Count - 1) Then
+        If intStartIndex <= (destList.Count - 1) Then
             '追加、変更された場合
             For i = intStartIndex To destList.Count - 1
                 Select Case destList.Item(i).EditFlag
@@ -88,6 +88,7 @@ Public Class CAbbr
                         DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                             '設定の編集があれば
+                            If intConvertCount >= cntDiff Then Exit For
                             If IsEnableSendMode(obj) = True Then
                                 ' When the slot holds an object, ConvertItem fills that object
                                 ' instead of creating one, and its EditFlag is replaced by the
