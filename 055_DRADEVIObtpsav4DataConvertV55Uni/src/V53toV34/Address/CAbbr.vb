@@ -43,10 +43,10 @@ Namespace V53toV34.Address
             ' 変換後要素数
             Dim j_ As Integer = 0
 
-            ' Nothing is written and 0 is returned unless intStartIndex is below the last index.
-            ' For example, with 5 destination entries, a start index of 4 or more skips the
+            ' Nothing is written and 0 is returned unless intStartIndex is at most the last index.
+            ' For example, with 5 destination entries, a start index of 5 or more skips the
             ' conversion.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' 変換対象要素のインデックスのリストを作成
                 For i = intStartIndex To destList.Count - 1
                     ' 編集フラグの確認
@@ -78,7 +78,7 @@ Namespace V53toV34.Address
                                  DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' 3.4 に存在する送信方式の場合のみ行う
-                                If (IsEnableSendMode(newItem53)) Then
+                                If (j_ < count AndAlso IsEnableSendMode(newItem53)) Then
                                     ' 変換前のパラメータと変換後の値を格納したパラメータを指定し変換する
                                     ConvertItem(newItem53, destList(i_(j_)))
 
@@ -234,8 +234,8 @@ Namespace V53toV34.Address
                             .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
 
                             ' Line is copied before the check below, so CommLine is overwritten
-                            ' only when that condition holds. A Nothing value in either compared
-                            ' property throws NullReferenceException on Equals.
+                            ' only when that condition holds. A Nothing Line throws
+                            ' NullReferenceException on Equals.
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
 
                             ' Ver.3.4の仕様上、暫定拡張定型表情報項目の「3. Device設定 送信方式、4. Serverへの反映」により決定する。
