@@ -52,9 +52,9 @@ Public Class CAbbr
         ' Only slots from intStartIndex onward whose EditFlag is Add or Update are reused. They
         ' are taken in index order and filled in source order.
         With destList
-            ' When intStartIndex is not below Count - 1, nothing is written and 0 is returned. For
-            ' example, with Count 5 and intStartIndex 4, no slot is touched.
-            If (intStartIndex < .Count - 1) Then
+            ' When intStartIndex is not below Count, nothing is written and 0 is returned. For
+            ' example, with Count 5 and intStartIndex 5, no slot is touched.
+            If (intStartIndex < .Count) Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case ADDRESS_V42.Device.Common.CEnumDefine.EEditFlag.Appended, ADDRESS_V42.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -75,6 +75,7 @@ Public Class CAbbr
                             ' slot.
                             Case ADDRESS_V53.Device.Common.CEnumDefine.EEditFlag.Appended, ADDRESS_V53.Device.Common.CEnumDefine.EEditFlag.Modified, ADDRESS_V53.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 If (IsEnableSendMode(item) = True) Then
+                                    If (iListIndex >= iCount) Then Exit For
                                     ' The existing slot object is filled in place, so it keeps its
                                     ' position in destList.
                                     ConvertItem(item, .Item(iArray(iListIndex)))
