@@ -63,7 +63,7 @@ Public Class CAbbr
 		Dim intDestIndex As Integer = 0
 			With destList
 
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex < .Count Then
 
 					' 変更, (新規追加)
 					For i = intStartIndex To .Count - 1
@@ -92,6 +92,7 @@ Public Class CAbbr
 								Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
 									' Delete is taken along with Modify and Append here, but an
 									' entry still counts only if its send mode is accepted.
+									If intDestIndex >= intEditCount Then Exit For
 									If IsEnableSendMode(item) Then
 										' 送信先を変換.
 										ConvertItem(item, .Item(intEditIndex(intDestIndex)))
