@@ -52,9 +52,9 @@ Namespace V55toV31.Address
             Dim intCounter As Integer = 0
 
 
-            ' Nothing is done and 0 is returned unless intStartIndex is below the last index; with
-            ' 5 destination entries, a start index of 4 or more returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is done and 0 is returned unless intStartIndex is below the entry count; with
+            ' 5 destination entries, a start index of 5 or more returns 0.
+            If intStartIndex < destList.Count Then
                 '' 宛先アドレス帳が変更された場合インデックス番号を求める
                 For i = intStartIndex To destList.Count - 1
                     ' The CHANGE and DELETE arms are empty on purpose, so they fall through to
@@ -86,11 +86,10 @@ Namespace V55toV31.Address
                             Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                  DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
-                                ' Each eligible source takes the next recorded slot, so the number
-                                ' of eligible sources with these flags must not exceed intCount,
-                                ' or intIndex(intCounter) is out of range. Sources with other
-                                ' flags, or ineligible send modes, use no slot.
-                                If IsEnableSendMode(source) Then
+                                ' Each eligible source takes the next recorded slot; once all
+                                ' intCount slots are used, further sources are skipped. Sources
+                                ' with other flags, or ineligible send modes, use no slot.
+                                If intCounter < intCount AndAlso IsEnableSendMode(source) Then
                                     ' 送信モードが"英翻訳"のアドレス帳を書き換える
                                     ConvertItem(source, destList(intIndex(intCounter)))
                                     intCounter = intCounter + 1
@@ -285,8 +284,8 @@ Namespace V55toV31.Address
                         '' 回線
                         With .CommLine
                             .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
-                            ' The check below calls Equals on these values, so source Line and
-                            ' CommLine must not be Nothing here.
+                            ' The check below calls Equals on Line, so source Line must not be
+                            ' Nothing here.
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
                             '' V3.2互換の場合に"Line3", "Line4"を未設定に変換
                             '' 既存の設定でvalueに設定されている場合、
@@ -294,8 +293,8 @@ Namespace V55toV31.Address
                             '' NEXT_DOC対応
                             If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") _
                                 OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") Then
-                                ' Only CommLine is reset; the Line value copied above stays as it
-                                ' was.
+                                ' Setting CommLine to None turns Auto on and resets Line to
+                                ' Line1.
                                 .CommLine = "None"
                             End If
                         End With
