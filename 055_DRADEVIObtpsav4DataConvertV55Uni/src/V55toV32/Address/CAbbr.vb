@@ -65,7 +65,7 @@ Namespace V55toV32.Address
             Dim intCountEdit As Integer = 0
             Dim intCountMove As Integer = 0
             With destList
-                If (intStartIndex < .Count - 1) Then
+                If (intStartIndex <= .Count - 1) Then
                     ' Save index in V3.2 List which will be editted.
                     For intLoop = intStartIndex To .Count - 1
                         ' Modified and Added have empty Case bodies, so they drop out of the
@@ -98,6 +98,7 @@ Namespace V55toV32.Address
                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Fax-type entries do not use up a slot, so intCountMove
                                     ' counts only the entries actually converted.
+                                    If intCountMove >= intCountEdit Then Exit For
                                     If IsEnableSendMode(SourceItem) = True Then
                                         ' The flagged slot is updated in place. ConvertItem only
                                         ' creates a new object when the slot holds Nothing.
