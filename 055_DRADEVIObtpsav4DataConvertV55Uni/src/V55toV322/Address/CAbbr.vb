@@ -48,9 +48,9 @@ Namespace V55toV322.Address
             Dim sourceItem As DataObjectV55.Device.Address.CAbbr
 
             With destList
-                ' Nothing is moved when intStartIndex is at or past the last index, and 0 is
+                ' Nothing is moved when intStartIndex is past the last index, and 0 is
                 ' returned.
-                If intStartIndex < ((.Count) - 1) Then
+                If intStartIndex <= ((.Count) - 1) Then
                     For i = intStartIndex To ((.Count) - 1)
                         Dim editflag As DataObjectV322.Device.Common.CEnumDefine.EEditFlag = .Item(i).EditFlag
 
@@ -76,11 +76,10 @@ Namespace V55toV322.Address
                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' Send PC
-                                    If True = IsEnableSendMode(sourceItem) Then
+                                    If intCount < intEffectCount AndAlso True = IsEnableSendMode(sourceItem) Then
                                         ' The nth sendable source entry goes into the nth
-                                        ' qualifying slot. The number of sendable source entries
-                                        ' must not exceed intEffectCount, or the index runs past
-                                        ' the end of the array.
+                                        ' qualifying slot. Sendable source entries beyond
+                                        ' intEffectCount are not converted.
                                         CAbbr.ConvertItem(sourceItem, .Item(intDestIndex(intCount)))
                                         intCount += 1
                                     End If
@@ -272,9 +271,9 @@ Namespace V55toV322.Address
                             .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
                             ' Equals is called on Line, so it may not be
-                            ' Nothing. When the test holds, CommLine becomes "None". Otherwise it
-                            ' keeps whatever value dest already had, while Line above is copied
-                            ' unchanged, including "Line3".
+                            ' Nothing. When the test holds, CommLine becomes "None", which turns
+                            ' Auto on and sets Line to "None". Otherwise Auto and Line stay as
+                            ' copied above.
                             If (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") _
                                 OrElse source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4")) Then
                                 .CommLine = "None"
