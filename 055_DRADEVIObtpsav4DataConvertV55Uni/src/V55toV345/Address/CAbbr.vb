@@ -50,9 +50,9 @@ Public Class CAbbr
         Dim Dest As Integer = 0
 
         With destList
-            ' When intStartIndex is not below Count - 1, nothing is collected, destList is left as
+            ' When intStartIndex is not below Count, nothing is collected, destList is left as
             ' it is and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -79,7 +79,7 @@ Public Class CAbbr
                         Select Case Source.EditFlag
                             Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
-                                If (IsEnableSendMode(Source)) Then
+                                If (IsEnableSendMode(Source)) AndAlso Dest < intTargetIndex Then
                                     ' The slot's item is not Nothing here, so ConvertItem updates
                                     ' it in place and does not create a new one.
                                     ConvertItem(Source, .Item(aryIndex(Dest)))
