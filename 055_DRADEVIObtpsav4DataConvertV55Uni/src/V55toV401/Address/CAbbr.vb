@@ -63,7 +63,7 @@ Namespace V55toV401.Address
 
             With destList
                 ' When this test fails, nothing is written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     ' rowMap collects, in ascending order, the indices of destination rows from
                     ' intStartIndex onward that are flagged Add or Modify. Rows with other flags
                     ' are never overwritten. Example: flags None, Add, Modify, None, Add with a
@@ -89,7 +89,7 @@ Namespace V55toV401.Address
                                 Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
-                                    If (IsEnableSendMode(sourceItem)) Then
+                                    If (IsEnableSendMode(sourceItem)) AndAlso intConvertCount < count Then
                                         ' The existing row is updated in place. Its EditFlag is
                                         ' replaced by the one mapped from the source entry.
                                         ConvertItem(sourceItem, destList(rowMap(intConvertCount)))
