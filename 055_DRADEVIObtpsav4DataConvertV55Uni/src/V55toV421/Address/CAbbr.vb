@@ -42,7 +42,7 @@ Public Class CAbbr
         With destList
 
             '***1.追加対象インデックスの取出し
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
                 ' For example, intStartIndex 2 with flags ADD, NOCHANGE, CHANGE, ADD at positions
                 ' 2 to 5 gives targets 2, 4 and 5, and intIndex ends at 3.
                 For intWork = intStartIndex To (.Count - 1)
@@ -67,6 +67,7 @@ Public Class CAbbr
                     Select Case itemWhole.EditFlag
                         Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                             'auroraとしての用紙が送信するか判定----------------V4.4.2.0 新機能 Start----------------'
+                            If intCopyIndex >= intIndex Then Exit For
                             If IsEnableSendMode(itemWhole) Then
                                 ' ConvertItem fills the existing entry in place instead of
                                 ' creating a new one, because itemPart is not Nothing.
