@@ -44,10 +44,9 @@ Namespace V55toV42.Address
 
             With destList
 
-                ' Nothing is moved and 0 is returned unless at least two slots lie at or after
-                ' intStartIndex, that is Count - intStartIndex >= 2. For example, Count 5 needs
-                ' intStartIndex 3 or less.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned unless a slot lies at or after intStartIndex.
+                ' For example, Count 5 needs intStartIndex 4 or less.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag()
                             Case V42_Common.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -72,11 +71,11 @@ Namespace V55toV42.Address
                                      V55_Common.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      V55_Common.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(src) Then
+                                        If intCopyCount >= intNewElm Then Exit For
                                         ' Each eligible source takes the next freed slot in order.
                                         ' The slot is not Nothing, so ConvertItem overwrites its
                                         ' fields in place instead of creating an entry. Eligible
-                                        ' sources are expected not to outnumber the freed slots,
-                                        ' since intElm has no entry past intNewElm - 1.
+                                        ' sources beyond the freed slots are not written.
                                         ConvertItem(src, .Item(intElm(intCopyCount)))
                                         intCopyCount = intCopyCount + 1
                                     End If
