@@ -144,14 +144,12 @@ Namespace V52toV55.UserAuth
             .IsSend = source.PublicUserSetting.ColorSend.IsSend
           End With
           With .FunctionLimit
-            ' The public user's print, scan, print-send, copy and fax-send values come from
-            ' AuthMode.ServerSetting.FunctionLimit, not from PublicUserSetting. The remaining
-            ' flags come from the public user's own limits.
-            .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-            .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-            .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-            .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-            .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+            ' All limits for the public user come from PublicUserSetting.
+            .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+            .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+            .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+            .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+            .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
 
             .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
             .EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput

@@ -165,12 +165,11 @@ Namespace V55toV421.UserAuth
                         .IsEnableAddressManualInput = source.PublicUserSetting.FunctionLimit.IsEnableAddressManualInput
                         .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
 
-                        ' Every branch below sets ColorPrint.IsPrint to True, so only
-                        ' BwPrint.IsPrint depends on the strings. One "All" or "BlackOnly" among
-                        ' Print, PrintSend and Copy enables black printing. For example, Print
-                        ' "Off", PrintSend "BlackOnly" and Copy "Off" gives True. All three "Off"
-                        ' gives False, because the last branch takes any other value, not just
-                        ' "None".
+                        ' ColorPrint.IsPrint is True only when one of Print, PrintSend and Copy is
+                        ' "All". One "All" or "BlackOnly" among them enables black printing. For
+                        ' example, Print "Off", PrintSend "BlackOnly" and Copy "Off" gives black
+                        ' only. All three "Off" gives neither, because the last branch takes any
+                        ' other value, not just "None".
                         With source.PublicUserSetting.FunctionLimit
                             ' This uses the same rule as the server function limit: only "Off"
                             ' disables, overriding the booleans copied just above.
@@ -207,12 +206,12 @@ Namespace V55toV421.UserAuth
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
                             Else
                                 If .EnablePrint2 = "BlackOnly" OrElse .EnablePrintSend2 = "BlackOnly" OrElse .EnableCopy2 = "BlackOnly" Then
-                                    ' Value “BlackOnly”     Color Print On / Black Print On 
-                                    dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                    ' Value “BlackOnly”     Color Print Off / Black Print On 
+                                    dest.PublicUserSetting.ColorPrint.IsPrint = False
                                     dest.PublicUserSetting.BwPrint.IsPrint = True
                                 Else
-                                    '  Value “None”             Color Print On / Black Print Off
-                                    dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                    '  Value “None”             Color Print Off / Black Print Off
+                                    dest.PublicUserSetting.ColorPrint.IsPrint = False
                                     dest.PublicUserSetting.BwPrint.IsPrint = False
                                 End If
                             End If

@@ -190,14 +190,12 @@ Public Class CAuthSetting
 
                 '利用を許可する機能(FunctionLimit):Device and Serverに対応
                 With .FunctionLimit
-                    ' For the public user, print, scan, print send, copy and fax send are taken
-                    ' from the server setting's limits, not the public user's own; the remaining
-                    ' items come from the public user.
-                    .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-                    .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-                    .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-                    .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                    .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                    ' All limits for the public user come from PublicUserSetting.
+                    .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+                    .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+                    .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+                    .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+                    .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
                     .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
                     .EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput
                     .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
