@@ -42,9 +42,8 @@ Namespace V55tov511s.Address
             Dim arrindexUpdate() As Integer = Nothing
             Dim indexDest As Integer = 0
 
-            ' Nothing is moved and 0 is returned unless intStartIndex is below the last index. A
-            ' start equal to the last index also returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved and 0 is returned unless intStartIndex is at or below the last index.
+            If intStartIndex <= destList.Count - 1 Then
                 'EDIT情報から取り込む開始位置のインデクスリストを作成
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
@@ -70,9 +69,9 @@ Namespace V55tov511s.Address
                                 DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                 DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(itemSource) = True Then
-                                    ' Each qualifying source takes the next slot in order. There
-                                    ' must be at least as many slots as qualifying sources for
-                                    ' arrindexUpdate to hold an entry at indexDest.
+                                    If indexDest >= cntUpdate Then Exit For
+                                    ' Each qualifying source takes the next slot in order.
+                                    ' Qualifying sources beyond the slots are not written.
                                     ConvertItem(itemSource, destList(arrindexUpdate(indexDest)))
                                     indexDest = indexDest + 1
                                 End If

@@ -31,9 +31,9 @@ Namespace V55tov511s.UserAuth
 			intCntStore = 0
 			Dim intIndex As Integer = 0
 
-			' Start positions at or past the last index of destList leave it untouched, and the
+			' Start positions past the last index of destList leave it untouched, and the
 			' function returns 0.
-			If intStartIndex < destList.Count - 1 Then
+			If intStartIndex <= destList.Count - 1 Then
 
 				For intCnt = intStartIndex To destList.Count - 1
 					Select Case destList.Item(intCnt).EditFlag
@@ -59,6 +59,7 @@ Namespace V55tov511s.UserAuth
 						Select Case sourceItem.EditFlag
 							Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
 
+								If intIndex >= intCntStore Then Exit For
 								ConvertItem(sourceItem, destList.Item(ArrayList(intIndex)), oAppOption)
 
 								intIndex = intIndex + 1

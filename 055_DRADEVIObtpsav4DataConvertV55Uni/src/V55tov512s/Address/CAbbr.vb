@@ -53,9 +53,8 @@ Public Class CAbbr
         intCount = 0
         result = 0
 
-        ' If intStartIndex is not below destList.Count - 1, destList is left untouched and 0 is
-        ' returned.
-        If intStartIndex < destList.Count - 1 Then
+        ' If intStartIndex is past the last index, destList is left untouched and 0 is returned.
+        If intStartIndex <= destList.Count - 1 Then
             With destList
                 '変更対象を配列に記録
                 For i = intStartIndex To .Count - 1
@@ -84,10 +83,10 @@ Public Class CAbbr
                                 DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                 DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
                                 If IsEnableSendMode(DataObjAbbrNV512s) Then
+                                    If result >= intCount Then Exit For
                                     ' The existing destination object is passed in, so ConvertItem
-                                    ' updates it in place rather than allocating. More qualifying
-                                    ' source entries than recorded slots would index past
-                                    ' arrChangeIndex and throw.
+                                    ' updates it in place rather than allocating. Qualifying
+                                    ' source entries beyond the recorded slots are not written.
                                     ConvertItem(DataObjAbbrNV512s, .Item(arrChangeIndex(result)))
                                     result = result + 1
                                 End If

@@ -32,9 +32,8 @@ Public Class CUser
         Dim intArray() As Integer = Nothing
         intTmp = 0
 
-        ' The guard is strict, so nothing is moved when intStartIndex is the last index or beyond,
-        ' and the method returns 0.
-        If (intStartIndex < destList.Count - 1) Then
+        ' Nothing is moved when intStartIndex is past the last index, and the method returns 0.
+        If (intStartIndex <= destList.Count - 1) Then
             For i = intStartIndex To destList.Count - 1
                 ' Only destination slots flagged NEW_ADD or DELETE, from intStartIndex onward, are
                 ' collected as targets. Their indexes are kept in order in intArray.
@@ -59,6 +58,7 @@ Public Class CUser
                         Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
                              DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, _
                              DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                            If resultCounter >= intTmp Then Exit For
                             ConvertItem(item, destList(intArray(resultCounter)), oAppOption)
                             resultCounter += 1
                         Case Else
