@@ -228,7 +228,7 @@ Public Class CAbbr
                         .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line                                                                         '通信回線種別 
                         If True = source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") _
                             OrElse _
-                            True = source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") _
+                            True = source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") _
                             Then
 
                             .CommLine = "None"
