@@ -150,12 +150,12 @@ Namespace V53toV612.UserAuth
                         .IsSend = source.PublicUserSetting.ColorSend.IsSend
                     End With
                     With .FunctionLimit
-                        'V4.2.0 Block No.20 Overtake .EnablePrint .EnableScan .EnablePrintSend .EnableCopy .EnableFaxSend from company
-                        .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-                        .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-                        .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-                        .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                        .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                        ' All limits for the public user come from PublicUserSetting.
+                        .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+                        .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+                        .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+                        .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+                        .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
 
                         ' Block No.24 >>
                         .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
