@@ -155,15 +155,13 @@ Namespace V53toV72.UserAuth
                     .ColorSend.IsSend = source.PublicUserSetting.ColorSend.IsSend
                     'Virtual Function Limit of Public User
                     With .FunctionLimit
-                        ' The first five limits come from the server-level FunctionLimit strings,
-                        ' not from the public user's own settings; the remaining flags come from
-                        ' PublicUserSetting. These use EnablePrint and its siblings, not the "2"
-                        ' fields that set the server flags above.
-                        .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-                        .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-                        .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-                        .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                        .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                        ' All limits for the public user come from PublicUserSetting. These use
+                        ' EnablePrint and its siblings, not the "2" fields that set the server flags above.
+                        .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+                        .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+                        .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+                        .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+                        .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
                         .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
                         .EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput
                         .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
