@@ -185,14 +185,12 @@ Namespace V55toV60.UserAuth
 
                     'System Limit
                     With .FunctionLimit
-                        ' These five public user limits are taken from the source server setting,
-                        ' not from the source public user setting. The remaining flags below come
-                        ' from the public user setting.
-                        .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint           'print
-                        .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan             'scan
-                        .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend   'Print→Scan
-                        .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy             'Copy
-                        .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend       'Fax Send
+                        ' All limits for the public user come from PublicUserSetting.
+                        .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint           'print
+                        .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan             'scan
+                        .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend   'Print→Scan
+                        .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy             'Copy
+                        .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend       'Fax Send
 
                         .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
                         .EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput
