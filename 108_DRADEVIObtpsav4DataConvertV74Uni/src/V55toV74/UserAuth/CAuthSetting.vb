@@ -208,13 +208,13 @@ Namespace V55toV74.UserAuth
                     '' 機能制限
                     With .FunctionLimit
                         ''ASIロール
-                        .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
+                        .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
                         ' Like EnablePrint above, these role values come from the server setting's
                         ' function limit, not from the public user's own function limit.
-                        .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-                        .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-                        .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                        .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                        .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+                        .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+                        .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+                        .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
                         ''新規項目(PS名称：ADA Enableの修正)
                         .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
                         ' From here on, the values come from the public user's own function limit.
