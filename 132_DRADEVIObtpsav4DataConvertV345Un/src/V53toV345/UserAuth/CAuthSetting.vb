@@ -185,9 +185,9 @@ Namespace V53toV345.UserAuth
                             End If
                             ' ColorPrint.IsPrint and BwPrint.IsPrint copied above are overwritten
                             ' here from the print, print send and copy strings. If any of them is
-                            ' "All", or failing that any is "BlackOnly", both become True.
-                            ' Otherwise ColorPrint is True and BwPrint is False. For example,
-                            ' "Off", "Off", "Off" gives True and False.
+                            ' "All", both become True; failing that, if any is "BlackOnly", only
+                            ' BwPrint is True. Otherwise both are False. For example,
+                            ' "Off", "Off", "Off" gives False and False.
                             flgFuncLimitChange = If(.EnablePrint2 = "All" OrElse .EnablePrintSend2 = "All" OrElse _
                                     .EnableCopy2 = "All", 1, 0)
 
@@ -198,10 +198,10 @@ Namespace V53toV345.UserAuth
                                 flgFuncLimitChange = If(.EnablePrint2 = "BlackOnly" OrElse .EnablePrintSend2 = "BlackOnly" OrElse _
                                     .EnableCopy2 = "BlackOnly", 1, 0)
                                 If flgFuncLimitChange = 1 Then
-                                    dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                    dest.PublicUserSetting.ColorPrint.IsPrint = False
                                     dest.PublicUserSetting.BwPrint.IsPrint = True
                                 Else
-                                    dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                    dest.PublicUserSetting.ColorPrint.IsPrint = False
                                     dest.PublicUserSetting.BwPrint.IsPrint = False
                                 End If
                             End If
