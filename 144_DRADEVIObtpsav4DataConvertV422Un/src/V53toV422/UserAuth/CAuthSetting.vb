@@ -198,21 +198,21 @@ Namespace V53toV422.UserAuth
 
                         ' Print colour rights come from the print, print-send and copy strings and
                         ' overwrite the IsPrint values copied earlier. "All" is tested first
-                        ' across all three, then "BlackOnly". Either match sets both colour and
-                        ' B/W to True; otherwise colour is True and B/W is False. Example: print
-                        ' "Off", print-send "Off", copy "BlackOnly" gives both True.
+                        ' across all three, then "BlackOnly". "All" sets both colour and B/W to
+                        ' True, "BlackOnly" B/W only; otherwise both are False. Example: print
+                        ' "Off", print-send "Off", copy "BlackOnly" gives B/W only.
                         If .EnablePrint2 = "All" OrElse .EnablePrintSend2 = "All" OrElse .EnableCopy2 = "All" Then
                             dest.PublicUserSetting.ColorPrint.IsPrint = True
                             dest.PublicUserSetting.BwPrint.IsPrint = True
 
 
                         ElseIf .EnablePrint2 = "BlackOnly" OrElse .EnablePrintSend2 = "BlackOnly" OrElse .EnableCopy2 = "BlackOnly" Then
-                            dest.PublicUserSetting.ColorPrint.IsPrint = True
+                            dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = True
 
 
                         Else
-                            dest.PublicUserSetting.ColorPrint.IsPrint = True
+                            dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = False
                         End If
 
