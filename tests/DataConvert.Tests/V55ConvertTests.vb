@@ -63,6 +63,13 @@ Public Class V55ConvertTests
         users.Add(New V55.UserAuth.CUserInfo With {.EditFlag = V55.Common.CEnumDefine.EEditFlag.Registered})
         Assert.Equal(1, V34toV55.UserAuth.CUser.MoveCollection(V34ConvertTests.NewV34Data().Authentication.UserCollection, users, 0, New CAppOption))
         Assert.Equal("alice", users(0).AuthUserSetting.UserName)
+
+        ' V4.1 users, both edited, onto one Update slot.
+        Dim v41Users = DRADEVIO.bt.psa.v4.DataConvertV41.UnityToUnity.V20toV41.CConvertDevice.DataDataToV41(V23ConvertTests.NewV20Data()).Authentication.UserCollection
+        v41Users(0).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+        v41Users(1).EditFlag = v41Users(0).EditFlag
+        users(0).EditFlag = V55.Common.CEnumDefine.EEditFlag.Modified
+        Assert.Equal(1, V41toV55.UserAuth.CUser.MoveCollection(v41Users, users, 0, New CAppOption))
     End Sub
 
     <Fact>
