@@ -58,6 +58,10 @@ Public Class V55ConvertTests
         abbrs.Add(New V55.Address.CAbbr With {.EditFlag = V55.Common.CEnumDefine.EEditFlag.Modified})
         Assert.Equal(1, V30toV55.Address.CAbbr.MoveCollection(V31ConvertTests.NewV30Data().Address.AbbrCollection, abbrs, 0))
         Assert.Equal("Sales", abbrs(0).Name)
+        Dim fromV40 As New V55.Address.CAbbrCollection
+        fromV40.Add(New V55.Address.CAbbr With {.EditFlag = V55.Common.CEnumDefine.EEditFlag.Registered})
+        Assert.Equal(1, V40toV55.Address.CAbbr.MoveCollection(V40ConvertTests.NewV40Data().Address.AbbrCollection, fromV40, 0))
+        Assert.Equal("Sales", fromV40(0).Name)
 
         Dim users As New V55.UserAuth.CUserInfoCollection
         users.Add(New V55.UserAuth.CUserInfo With {.EditFlag = V55.Common.CEnumDefine.EEditFlag.Registered})
