@@ -77,6 +77,21 @@ Public Class V55ConvertTests
     End Sub
 
     <Fact>
+    Public Sub MoveCollectionUpToV53FillsAStartOnTheLastSlotAndStopsWhenTheSlotsRunOut()
+        ' The V4.01 data has three entries and two users for one destination slot each.
+        Dim v401Data = V401ConvertTests.NewV401Data()
+        Dim abbrs As New DRADEVIO.bt.psa.v4.DataObjectV53.Device.Address.CAbbrCollection
+        abbrs.Add(New DRADEVIO.bt.psa.v4.DataObjectV53.Device.Address.CAbbr With {.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V401toV53.Address.CAbbr.MoveCollection(v401Data.Address.AbbrCollection, abbrs, 0))
+        Assert.Equal("Sales", abbrs(0).Name)
+
+        Dim users As New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.CUserInfoCollection
+        users.Add(New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.CUserInfo With {.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V401toV53.UserAuth.CUser.MoveCollection(v401Data.Authentication.UserCollection, users, 0, New CAppOption))
+        Assert.Equal("alice", users(0).AuthUserSetting.UserName)
+    End Sub
+
+    <Fact>
     Public Sub ActiveDirectoryDomainWithEmptyEntryConvertsUnregistered()
         Dim v322Data = V322ConvertTests.NewV322Data()
         v322Data.Authentication.AuthSetting.AuthMode.AuthType = "Server"
