@@ -77,6 +77,31 @@ Public Class V55ConvertTests
     End Sub
 
     <Fact>
+    Public Sub MoveCollectionDownFromV55AndV53FillsAStartOnTheLastSlotAndStopsWhenTheSlotsRunOut()
+        ' One destination slot, the start on it: the first source entry fills it, the others are left.
+        Dim v55Data As V55.CDeviceData = NewV55Data()
+        Dim abbrs As New V50.Address.CAbbrCollection
+        abbrs.Add(New V50.Address.CAbbr With {.EditFlag = V50.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V55toV50.Address.CAbbr.MoveCollection(v55Data.Address.AbbrCollection, abbrs, 0))
+        Assert.Equal("Sales", abbrs(0).Name)
+
+        Dim users As New V50.UserAuth.CUserInfoCollection
+        users.Add(New V50.UserAuth.CUserInfo With {.EditFlag = V50.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V55toV50.UserAuth.CUser.MoveCollection(v55Data.Authentication.UserCollection, users, 0, New CAppOption))
+        Assert.Equal("alice", users(0).AuthUserSetting.UserName)
+
+        ' V5.3 users, both edited, onto one V5.1 slot.
+        Dim v53Users = V20toV53.CConvertDevice.DataDatatoV53(V23ConvertTests.NewV20Data(), New CAppOption, False).Authentication.UserCollection
+        For Each user As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.CUserInfo In v53Users
+            user.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+        Next
+        Dim v51Users As New DRADEVIO.bt.psa.v4.DataObjectV51.Device.UserAuth.CUserInfoCollection
+        v51Users.Add(New DRADEVIO.bt.psa.v4.DataObjectV51.Device.UserAuth.CUserInfo With {.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V53toV51.UserAuth.CUser.MoveCollection(v53Users, v51Users, 0, New CAppOption))
+        Assert.Equal("alice", v51Users(0).AuthUserSetting.UserName)
+    End Sub
+
+    <Fact>
     Public Sub MoveCollectionUpToV53FillsAStartOnTheLastSlotAndStopsWhenTheSlotsRunOut()
         ' The V4.01 data has three entries and two users for one destination slot each.
         Dim v401Data = V401ConvertTests.NewV401Data()
