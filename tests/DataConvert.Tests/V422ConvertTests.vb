@@ -39,4 +39,17 @@ Public Class V422ConvertTests
         Assert.Equal("Accounting", direct.Authentication.TrackCollection(0).TrackSetting.TrackName)
     End Sub
 
+    <Fact>
+    Public Sub AnAddressOnLine4GoesToV40WithoutItsLineAlsoWithAutoOn()
+        ' V4.0 takes no Line3 or Line4: such an entry's CommLine becomes "None", which also sets Line to "None".
+        Dim v422Data As V422.CDeviceData = V20toV422.CConvertDevice.DataDataToV422(V23ConvertTests.NewV20Data())
+        With v422Data.Address.AbbrCollection(1).FaxConfiguration.FaxCommonMode.CommLine
+            .IsAutoInfo = True
+            .Line = "Line4"
+        End With
+        Dim v40Abbr = V422toV40.CConvertDevice.DataDataToV40(v422Data).Address.AbbrCollection(1)
+        Assert.Equal("Office fax", v40Abbr.Name)
+        Assert.Equal("None", v40Abbr.FaxConfiguration.FaxCommonMode.CommLine.Line)
+    End Sub
+
 End Class
