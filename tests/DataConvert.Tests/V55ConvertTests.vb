@@ -133,4 +133,29 @@ Public Class V55ConvertTests
         Assert.False(servers(1).IsEntryInfo)
     End Sub
 
+    <Fact>
+    Public Sub PublicUserKeepsItsOwnLimitsAndNoColourRightDownFromV55()
+        Dim opt As New CAppOption
+        Dim v55Data As V55.CDeviceData = NewV55Data()
+        Dim auth = v55Data.Authentication.AuthSetting
+        auth.AuthMode.ServerSetting.FunctionLimit.EnableCopy = "True"
+        auth.PublicUserSetting.FunctionLimit.EnableCopy = "False"
+        Assert.Equal("False", V55toV52.CConvertDevice.DataDataToV52(v55Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+        Assert.Equal("False", V55toV521.CConvertDevice.DataDataToV521(v55Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+
+        ' Black-only copying gives black-and-white printing and no colour; all print-type limits off give neither.
+        Dim limit = auth.PublicUserSetting.FunctionLimit
+        limit.EnablePrint2 = "Off"
+        limit.EnablePrintSend2 = "Off"
+        For Each copy In {"BlackOnly", "Off"}
+            limit.EnableCopy2 = copy
+            Dim v322User = V55toV322.CConvertDevice.DataDataToV322(v55Data, opt).Authentication.AuthSetting.PublicUserSetting
+            Dim v345User = V55toV345.CConvertDevice.DataDataToV345(v55Data, opt).Authentication.AuthSetting.PublicUserSetting
+            Dim v421User = V55toV421.CConvertDevice.DataDataToV421(v55Data, opt).Authentication.AuthSetting.PublicUserSetting
+            Dim v422User = V55toV422.CConvertDevice.DataDataToV422(v55Data, opt).Authentication.AuthSetting.PublicUserSetting
+            Assert.False(v322User.ColorPrint.IsPrint Or v345User.ColorPrint.IsPrint Or v421User.ColorPrint.IsPrint Or v422User.ColorPrint.IsPrint)
+            Assert.Equal(copy = "BlackOnly", v322User.BwPrint.IsPrint And v345User.BwPrint.IsPrint And v421User.BwPrint.IsPrint And v422User.BwPrint.IsPrint)
+        Next
+    End Sub
+
 End Class
