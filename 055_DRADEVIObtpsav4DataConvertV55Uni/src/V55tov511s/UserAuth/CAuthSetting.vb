@@ -213,9 +213,9 @@ Namespace V55tov511s.UserAuth
 								dest.PublicUserSetting.ColorPrint.IsPrint = False
 								dest.PublicUserSetting.BwPrint.IsPrint = False
 							End If
-							' Colour sending is off only when both scan and fax send are "Off";
-							' any other value in either one keeps it on.
-							If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
+							' Colour sending is on only when scan or fax send is "All";
+							' any other values in both turn it off.
+							If .EnableScan2 <> "All" AndAlso .EnableFaxSend2 <> "All" Then
 								dest.PublicUserSetting.ColorSend.IsSend = False
 							Else
 								dest.PublicUserSetting.ColorSend.IsSend = True
