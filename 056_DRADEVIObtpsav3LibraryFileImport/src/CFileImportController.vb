@@ -34,6 +34,7 @@ Public Class CFileImportController
         Try
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
+            myFileImportData = New Data.CFileImportData
             With myFileImportData
                 myRequest = objRequest.Copy
                 .Request = objRequest.Copy
@@ -77,6 +78,9 @@ Public Class CFileImportController
                 Loop While .Result.Status = EStatus.NONE
 
                 myResult = .Result.Copy
+                For Each objShownForm As Form In .Forms
+                    objShownForm.Dispose()
+                Next
                 If .Result.Status = EStatus.OK Then
                     myResult.FileClass = .SettingData.FileData.FileClass
                     ' LimitListSelect is set only for LIST_SELECT requests. ImportStartRow decides
@@ -144,8 +148,10 @@ Public Class CFileImportController
                     ' Delimiter, Item] with No on Item leaves [FileSelecter], and a new Delimiter
                     ' page is added. This needs at least two pages in the list. With exactly two,
                     ' the list empties and nextFormControl starts over with the first page.
+                    CType(.Forms(.Forms.Count - 1), Form).Dispose()
                     .Forms(.Forms.Count - 1) = Nothing
                     .Forms.RemoveAt(.Forms.Count - 1)
+                    CType(.Forms(.Forms.Count - 1), Form).Dispose()
                     .Forms(.Forms.Count - 1) = Nothing
                     .Forms.RemoveAt(.Forms.Count - 1)
                     nextFormControl()
