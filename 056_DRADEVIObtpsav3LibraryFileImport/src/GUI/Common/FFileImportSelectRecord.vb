@@ -933,7 +933,7 @@ Friend Class FFileImportSelectRecord
                             Next
 
                             '名前が存在しない場合
-                            If Not blnNameExist Then
+                            If Not blnNameExist AndAlso Not blnSerchKey Then
                                 objWk.SearchKey = Utility.CommonUtl.GetSearchKey(Me.Handle, "", myFileImportData.Request.CommonSetting.IsJapan)
                             End If
 
