@@ -198,7 +198,7 @@ Friend Class FLdifItemSetting
                     Panel3.Height -= Panel313.Height
                     ' Hidden panels are docked Top. Reducing Panel31, the group box and Panel3 by
                     ' their heights closes the gap, and Panel2 below moves up.
-                    Panel3.Height -= Panel313.Height
+                    Panel3.Height -= Panel314.Height
 
                     myItemSettingCount = 2
 
@@ -863,6 +863,7 @@ Friend Class FLdifItemSetting
             myFileImportData.SettingData.LdfSetting.CodePageManualCode = 0
             myFileImportData.SettingData.LdfSetting.CodePageManualName = ""
         End If
+        oForm.Dispose()
         lblCodePageManual_No.Text = myFileImportData.SettingData.LdfSetting.CodePageManualName
     End Sub
 
