@@ -523,14 +523,14 @@ Friend Class FStructuredTextItemSetting
 
             If myFileImportData.Request.ImportItem = EImportItem.USER Then
                 '必須部分が取得できていない場合は取込み対象外となる
-                For intColumn = 0 To myFileImportData.SettingData.FileData.CsvData.GetLowerBound(1)
+                For intColumn = 0 To myFileImportData.SettingData.FileData.CsvData.GetUpperBound(1)
                     If myFileImportData.SettingData.FileData.CsvData(0, intColumn) <> "" Then
                         '取得できた場合
                         Exit For
                     End If
                 Next
 
-                If intColumn > myFileImportData.SettingData.FileData.CsvData.GetLowerBound(1) Then
+                If intColumn > myFileImportData.SettingData.FileData.CsvData.GetUpperBound(1) Then
 
                     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
                     '入力エラー
