@@ -129,7 +129,7 @@ Friend Class CheckUtl
         ' The range check runs only after the digits-only and length checks pass.
         If chkNumeric(strCheckValue, blnNecessary, intMaxLength, enmErrorCode) = False Then
             Return False
-        Else
+        ElseIf strCheckValue <> "" Then
             '最小値と最大値のチェック
             If CInt(strCheckValue) < intMinValue _
                 Or CInt(strCheckValue) > intMaxValue Then
@@ -337,7 +337,7 @@ Friend Class CheckUtl
         If bInSpace Then
             intPickupObject = &H20          '半角スペースのASCIIコード
         Else
-            intPickupObject = &H21          '半角感嘆符のASCIIコード（先頭の制御コード群の次）
+            intPickupObject = &H30          '数字0のASCIIコード（追加で許可する文字なし）
         End If
 
         ByteCode = Encoding.UTF8.GetBytes(strCheckValue)
