@@ -93,8 +93,8 @@ Public Class CWizardControl
                 fm.RegisteredUserList = m_RegisteredDatas
                 fm.DataLength = m_DataLength
                 fm.ShowInTaskbar = False
-                ' m_Result changes only on OK; cancelling keeps whatever an earlier run left
-                ' there.
+                ' m_Result changes on OK, and an error clears it; cancelling keeps whatever an
+                ' earlier run left there.
                 If fm.ShowDialog() = DialogResult.OK Then
                     ' CSVファイル結果を取得
                     m_Result = fRead.GetExportData
@@ -104,7 +104,8 @@ Public Class CWizardControl
                     End If
                 End If
             Catch ex As Exception
-
+                m_Result = Nothing
+                MessageBox.Show(CResourceUtility.GetResourceMessage("Message.FailedDataLoad"), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End Try
         End Using
     End Sub
