@@ -57,6 +57,8 @@ Namespace GUI
             ' ParsedData is indexed (column, row), so dimension 1 is rows. With 10 rows the range
             ' is 0 to 9, which matches the "(0-9)" label.
             updHeaderStartRow.Maximum = m_FileReader.ParsedData.GetUpperBound(1)
+            ' Setting the range may raise ValueChanged, which attaches the handlers again.
+            removeCheckHandler()
 
             '区切り文字群
             chkComma_Acs.Checked = False
@@ -190,6 +192,7 @@ Namespace GUI
                 m_FileReader.ParseColumn()
                 updateList()
             Catch ex As System.Exception
+                MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             Finally
                 Me.Enabled = True
@@ -296,7 +299,7 @@ Namespace GUI
                 updateList()
 
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Finally
                 Me.Cursor = System.Windows.Forms.Cursors.Default
                 Me.Enabled = True
