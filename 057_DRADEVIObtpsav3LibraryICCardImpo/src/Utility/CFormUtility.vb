@@ -311,8 +311,8 @@ Namespace Utility
                 Exit Sub
             End If
             Dim hp As HelpProvider = CType(pi.GetValue(parentfrm, Nothing), HelpProvider)
-            hp.HelpNamespace = CConst.HELP_FOLDER
             If Not hp Is Nothing Then
+                hp.HelpNamespace = CConst.HELP_FOLDER
                 DoShowHelp(parentfrm, hp)
             End If
         End Sub
