@@ -47,6 +47,8 @@ Namespace Utility
         ''' </summary>
         Public Shared Sub SetListViewStyle2(ByVal target As ListView)
             With target
+                .BeginUpdate()
+
                 .Clear()
                 .View = System.Windows.Forms.View.Details
                 .GridLines = True
