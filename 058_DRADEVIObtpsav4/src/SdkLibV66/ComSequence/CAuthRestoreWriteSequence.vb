@@ -250,6 +250,8 @@ Namespace SdkLibV66.ComSequence
 			Result = Me.Connect(Me.m_DeviceManagementInfo)
 			If Result = False Then
 				LastError = ESDKLIBERROR.CONNECT
+				Me.myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+				Me.myLogger.Close()
 				Return False
 			End If
 			' イベントレイズ
@@ -259,6 +261,8 @@ Namespace SdkLibV66.ComSequence
 			Result = Me.Login()
 			If Result = False Then
 				LastError = ESDKLIBERROR.LOGIN
+				Me.myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+				Me.myLogger.Close()
 				Return False
 			End If
 			'//++タスク管理ID【FE042】 2013.02.10 START
@@ -271,6 +275,9 @@ Namespace SdkLibV66.ComSequence
 			Result = Me.GetDeviceInfo_SupportFunction()
 			If Result = False Then
 				LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+				Logout()
+				Me.myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+				Me.myLogger.Close()
 				Return False
 			End If
 
@@ -511,8 +518,8 @@ Namespace SdkLibV66.ComSequence
 					' store mode is on there.
 					If (m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod.Equals(CAuthDeviceSetting.EnumAuthDeviceMethodName.None.ToString)) Then
 						If Not m_targetDevice.DeviceData.Authentication.AuthSetting.TrackMode.IsWithUserAuthentication() Then
-							If Not m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod.Equals(CAuthDeviceSetting.EnumAuthDeviceMethodName.None.ToString) Then
-								If m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.IsPrinterJobStoreMode Then
+							If Not t_AuthDeviceSettingBefore.DeviceAuthMethod.Equals(CAuthDeviceSetting.EnumAuthDeviceMethodName.None.ToString) Then
+								If t_AuthDeviceSettingBefore.IsPrinterJobStoreMode Then
 									' 現在の値はOn（or Force）で書き込み時の指定がOff -> Offに変更
 									m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.IsPrinterJobStoreMode = False
 								End If
@@ -654,7 +661,8 @@ Namespace SdkLibV66.ComSequence
 				' This cleanup runs after every Return inside the Try, including the success
 				' Return True, so ExitDeviceLock, GetDeviceStatus, Logout and the log footer are
 				' always called once EnterDeviceLock has been attempted. Failures before the Try
-				' (connect, login, support-function read) return without any of it.
+				' (connect, login, support-function read) close the log themselves, and a failed
+				' support-function read also logs out.
 				Try
 
 					If LastError() <> ESDKLIBERROR.NO_ERROR Then
