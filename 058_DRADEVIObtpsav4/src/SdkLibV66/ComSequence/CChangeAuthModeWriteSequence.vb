@@ -31,6 +31,8 @@ Namespace SdkLibV66.ComSequence
 
             If Me.m_targetDevice Is Nothing Then
                 Me.m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Return
             End If
             ' The result is built from a copy, so m_targetDevice keeps its own data.
             Me.m_ResultDevice = Me.m_targetDevice.Copy()
@@ -99,12 +101,12 @@ Namespace SdkLibV66.ComSequence
                 System.Threading.Thread.Sleep(AFTER_LOGIN_WAIT)
             End If
 
-            If Not GetDeviceInfo_SupportFunction() Then
-                LastError = CSdkSequence.ESDKLIBERROR.GET_SUPPORTFUNCTION
-                Return False
-            End If
-
             Try
+                If Not GetDeviceInfo_SupportFunction() Then
+                    LastError = CSdkSequence.ESDKLIBERROR.GET_SUPPORTFUNCTION
+                    Return False
+                End If
+
                 If Not EnterDeviceLock() Then
                     LastError = CSdkSequence.ESDKLIBERROR.DEVICE_LOCK
                     Return False
@@ -119,8 +121,10 @@ Namespace SdkLibV66.ComSequence
                 ' logged.
                 If auditLogStatus = CSdkSequence.EAuditLogStatus.Full Then
                     Dim fullMessageBox As New CMessageBox()
-                    progressResume()
+                    progressSuspend()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    progressResume()
+                    LastError = CSdkSequence.ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 End If
 
