@@ -46,6 +46,9 @@ Public Class CChangeCounterWriteSequence
 
         If Nothing Is m_targetDevice Then
             Me.m_ExecuteResult = False
+            RaiseEvent NextProgress(100)
+            RaiseEvent TakEnd()
+            Return
         End If
 
         ' Snapshots are taken before any device traffic. m_BeforeDeviceData is the device-side
@@ -85,28 +88,28 @@ Public Class CChangeCounterWriteSequence
 
         myLogger.LogHeader(CResourceUtility.GetResourceMessage("Common.Function.ChangeCounter"))
 
-        ' These returns leave before the Try, so the Finally below (unlock, logout, log footer,
-        ' logger close) does not run for connect, login or support-function failures.
+        ' This return leaves before the Try, so the Finally below (unlock, logout, log footer,
+        ' logger close) does not run for connect failures.
         If Not Connect(m_DeviceManagementInfo) Then
             LastError = ESDKLIBERROR.CONNECT
             Return False
         End If
         RaiseEvent NextProgress(30)
-        If Not Login() Then
-            LastError = ESDKLIBERROR.LOGIN
-            Return False
-        End If
-        ' AFTER_LOGIN_WAIT is both the switch and the delay in milliseconds; zero skips the pause.
-        If AFTER_LOGIN_WAIT Then
-            System.Threading.Thread.Sleep(AFTER_LOGIN_WAIT)
-        End If
-
-        If Not GetDeviceInfo_SupportFunction() Then
-            LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
-            Return False
-        End If
-
         Try
+            If Not Login() Then
+                LastError = ESDKLIBERROR.LOGIN
+                Return False
+            End If
+            ' AFTER_LOGIN_WAIT is both the switch and the delay in milliseconds; zero skips the pause.
+            If AFTER_LOGIN_WAIT Then
+                System.Threading.Thread.Sleep(AFTER_LOGIN_WAIT)
+            End If
+
+            If Not GetDeviceInfo_SupportFunction() Then
+                LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Return False
+            End If
+
             ' The lock is taken inside the Try, so the Finally calls ExitDeviceLock on every later
             ' exit, including when this call fails.
             If Not EnterDeviceLock() Then
@@ -124,8 +127,10 @@ Public Class CChangeCounterWriteSequence
             ' A full audit log stops the run before anything is read or written.
             If currentLogStatus = EAuditLogStatus.Full Then
                 Dim msg As New CMessageBox()
-                progressResume()
+                Me.progressSuspend()
                 CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                progressResume()
+                Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                 Return False
             End If
 
