@@ -295,6 +295,15 @@ Namespace SdkLibV66.ComSequence
 
                 Return True
             Catch ex As Exception
+                If Not OpenAPIConnectFlag Then
+                    Me.LastError = ESDKLIBERROR.CONNECT
+                ElseIf Not LogoutFlag Then
+                    Me.LastError = ESDKLIBERROR.LOGIN
+                ElseIf Not OpenDeviceLockFlag Then
+                    Me.LastError = ESDKLIBERROR.DEVICE_LOCK
+                Else
+                    Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                End If
             Finally
                 ' Raised on every exit, including early returns and exceptions, so listeners
                 ' always get a closing empty status.
