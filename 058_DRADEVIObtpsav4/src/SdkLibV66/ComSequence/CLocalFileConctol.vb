@@ -456,7 +456,10 @@ Namespace SdkLibV66.ComSequence
         Public Shared Function ImportLocalFile(ByVal _FileName As String, ByVal cryptoKey As String) As CDevice
             '指定されたファイル名から、デバイスデータを取得
             Dim _CommonBackupContainer As CCommonBackupContainer = CBackupDataFactory.LoadFromFileWithCrypto(_FileName, cryptoKey)
-            ' Expects a file that loads and holds at least one MFP entry. No part of the result is
+            If _CommonBackupContainer Is Nothing Then
+                Return Nothing
+            End If
+            ' Expects a loaded file to hold at least one MFP entry. No part of the loaded result is
             ' checked before use.
             Return _CommonBackupContainer.MfpDataList(0).IntegratedMfpData.Device
         End Function
