@@ -171,20 +171,23 @@ Namespace SdkLibV66.ComSequence
                             myLogger.XmlLog("WriteUserAuthData_In", msg)
 
                             bMakeAttachmentFile = True
-                            res = m_Req.Request("AppReqSetUserAuthData", resendcount, delaytime, msg, attachfilename, bMakeAttachmentFile)
-                            myLogger.XmlLog("WriteUserAuthData_Out", res)
-                            'シーケンスクラスのレスポンス保持用内部変数にAppRequest()の結果をセットする
-                            m_Response = res
-                            myLogger.log(attachfilename, "WriteUserAuthData_AttachmentFile", "")
-                            ' The temp file is removed after the request whatever the reply,
-                            ' before the reply is checked. A failed delete is ignored and does not
-                            ' change the result.
                             Try
-                                If IO.File.Exists(attachfilename) = True Then
-                                    IO.File.Delete(attachfilename)
-                                End If
-                            Catch ex As Exception
+                                res = m_Req.Request("AppReqSetUserAuthData", resendcount, delaytime, msg, attachfilename, bMakeAttachmentFile)
+                                myLogger.XmlLog("WriteUserAuthData_Out", res)
+                                'シーケンスクラスのレスポンス保持用内部変数にAppRequest()の結果をセットする
+                                m_Response = res
+                                myLogger.log(attachfilename, "WriteUserAuthData_AttachmentFile", "")
+                            Finally
+                                ' The temp file is removed after the request whatever the reply,
+                                ' before the reply is checked. A failed delete is ignored and does not
+                                ' change the result.
+                                Try
+                                    If IO.File.Exists(attachfilename) = True Then
+                                        IO.File.Delete(attachfilename)
+                                    End If
+                                Catch ex As Exception
 
+                                End Try
                             End Try
 
                             ' The first rejected write ends the method, so later users are not
