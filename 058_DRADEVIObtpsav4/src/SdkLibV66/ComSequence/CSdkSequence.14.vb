@@ -493,6 +493,7 @@ Namespace SdkLibV66.ComSequence
                 myLogger.log(filename, "WriteTrackByPackage_AttachmentFile", "")
 
                 If CMessageUtility.IsAck(response_xml, m_MessageNamespace) Then
+                    _TrackSettingCnt = _TrackInfoCollection.Count
                     log("SetPackageData", True, GetMessageResource("TrackSetting"))
                 Else
                     ' Fault parsing here is not wrapped in its own Try. If the fault cannot be
