@@ -315,7 +315,7 @@ Namespace SdkLibV66.ComSequence
         ''' <param name="grpList"></param>
         ''' <returns>処理結果</returns>
         Public Function DeleteGroupAbbr(ByVal grpList As CGroupAbbrCollection) As Boolean
-            If (Not isSupportAbbr()) Then
+            If (Not isSupportGroupAbbr()) Then
                 Return True
             End If
             Const STARTNO As Integer = 0
@@ -361,8 +361,8 @@ Namespace SdkLibV66.ComSequence
         ''' </summary>
         ''' <param name="pgList"></param>
         Public Function DeleteProgramKey(ByVal pgList As CProgramKeyCollection) As Boolean
-            ' This method is gated on abbreviation support, not on program key support.
-            If (Not isSupportAbbr()) Then
+            ' This method is gated on program key support.
+            If (Not isSupportProgramKey()) Then
                 Return True
             End If
             Const STARTNO As Integer = 0
@@ -613,10 +613,10 @@ Namespace SdkLibV66.ComSequence
                             If m_Fault IsNot Nothing Then
                                 worker = m_Fault.detail.Result.ErrorDetails
                             End If
-                            ' A failed update is logged but the loop goes on to the next entry,
-                            ' and the method still returns True, so a True result here does not
-                            ' mean every update was accepted.
+                            ' A failed update is logged and ends the run with False; entries
+                            ' updated before it stay updated.
                             Me.log("RegistGroupAbbr", False, grpData.Name)
+                            Return False
                         End If
                     End If
                 Next
