@@ -243,6 +243,9 @@ Namespace SdkLibV66.ComSequence
             End If
             '開始タグ検索
             iStart = xmlString.IndexOf(deleteTag)
+            If iStart < 0 Then
+                Return (xmlString)
+            End If
             ' 終了タグ置換
             dst = deleteTag
             ' Insert(1, "/") turns the start tag into the matching end tag, e.g. "<Name>" becomes
