@@ -198,7 +198,7 @@ Namespace SdkLibV66.ComSequence
                     'add condition if we do not save auth data
                     If DeviceAuthMethod.Equals("") = False AndAlso (myUserInfo.UserAuthData.AuthData Is Nothing) = False Then
                     Else
-                        If myUserInfo.UserAuthData.AuthData.Length > 0 AndAlso (myUserInfo.UserAuthData.AuthData2 Is Nothing) = False OrElse myUserInfo.UserAuthData.AuthData2.Length > 0 Then
+                        If ((myUserInfo.UserAuthData.AuthData Is Nothing) = False AndAlso myUserInfo.UserAuthData.AuthData.Length > 0) OrElse ((myUserInfo.UserAuthData.AuthData2 Is Nothing) = False AndAlso myUserInfo.UserAuthData.AuthData2.Length > 0) Then
                         Else
                             ' Skipped users raise no progress event, so the index in the progress
                             ' text can jump, for example from 2/10 to 4/10.
