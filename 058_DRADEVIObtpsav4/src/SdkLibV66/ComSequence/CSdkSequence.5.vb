@@ -23,8 +23,8 @@ Namespace SdkLibV66.ComSequence
             End If
 
             Dim header As String = Logger.CResourceUtility.GetResourceMessage("WriteTsiSettingMsg")
-            ' The total is the entry count of the first TSI list, and the same footer is used for
-            ' both loops.
+            ' The total is the entry count of the first TSI list; the second loop builds its own
+            ' total from the second list.
             Dim footer As String = "/" + (m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiList.Count).ToString
 
             Try
@@ -73,7 +73,7 @@ Namespace SdkLibV66.ComSequence
                     If Not m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList(idx).Equals(m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList(idx)) Then
 
                         ' ステータスバー更新用イベント発生
-                        RaiseEvent NowExcutingStatus(header + (idx + 1).ToString + footer)
+                        RaiseEvent NowExcutingStatus(header + (idx + 1).ToString + "/" + (m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Count).ToString)
 
                         Dim body As String = CMessageUtility.GetTsi2SettingMessage(m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList(idx), m_MessageNamespace)
                         Dim request As String = _
@@ -132,7 +132,7 @@ Namespace SdkLibV66.ComSequence
             ' Sends one request per year and month from the start to the end of the list. The
             ' first refusal ends the method with False.
             For k As Integer = sy To j
-                For l As Integer = sm To i
+                For l As Integer = If(k = sy, sm, 1) To If(k = j, i, 12)
                     body = CMessageUtility.GetWorkingDaySettingListMessage(m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.WorkingDaySetting.WorkingDaySettingList.GetMonthlySetting(k, l), m_MessageNamespace)
                     request = String.Format("<AppReqSetWorkingDaySetting><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><Year>{2}</Year><Month>{3}</Month>{4}</AppReqSetWorkingDaySetting>", m_AuthKey, m_LockKey, k, l, body)
                     myLogger.XmlLog("WriteWorkingDaySetting_In", request)
