@@ -543,7 +543,10 @@ Namespace SdkLibV66.ComSequence
     Public Property LastSdkError() As Integer
       Get
         If m_Fault IsNot Nothing Then
-          Return -1
+          Dim code As Integer
+          If Integer.TryParse(m_Fault.faultcode, code) Then
+            Return code
+          End If
         End If
         Return -1
       End Get
