@@ -441,6 +441,7 @@ Namespace SdkLibV66.ComSequence
 
 
                 If CMessageUtility.IsAck(response, Me.m_MessageNamespace) Then
+                    intSuccessCount = _TrackInfoCollection.Count
                     log("DeletePackageData", True, GetMessageResource("TrackSetting"))
                 Else
                     m_Fault = CMessageUtility.GetFault(response, Me.m_MessageNamespace)
@@ -551,6 +552,7 @@ Namespace SdkLibV66.ComSequence
 
 
                 If CMessageUtility.IsAck(response, Me.m_MessageNamespace) Then
+                    intSuccessCount = _UserInfoCollection.Count
                     log("DeletePackageData", True, GetMessageResource("UserSetting"))
                 Else
                     m_Fault = CMessageUtility.GetFault(response, Me.m_MessageNamespace)
