@@ -364,8 +364,6 @@ Public Class CResourceUtility
             namespacestr = sRootNamespace & "." & target.Name
         End If
 
-        namespacestr = sRootNamespace & "." & target.Name
-
         Dim RetValue As String = GetResource(namespacestr)
 
         Return RetValue
