@@ -29,11 +29,12 @@ Public Class CSetDateTimeController
 
     End Sub
 	Public Sub Execute()
-		Dim frm As New FCommonProgress
-		frm.ComExecutable = m_ComExecutable
-		Application.DoEvents()
-		' Blocks until the dialog closes; read the results afterwards.
-		frm.ShowDialog(m_ParentForm)
+		Using frm As New FCommonProgress
+			frm.ComExecutable = m_ComExecutable
+			Application.DoEvents()
+			' Blocks until the dialog closes; read the results afterwards.
+			frm.ShowDialog(m_ParentForm)
+		End Using
 	End Sub
     Public ReadOnly Property DeviceManagementInfo() As CDeviceManagementInfo
         Get
