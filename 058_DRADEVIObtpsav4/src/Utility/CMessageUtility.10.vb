@@ -69,7 +69,7 @@ Namespace Utility
                 ElseIf ("FelicaPrivate".Equals(_CardType)) Then
                     nBioDataByteSize = 16
                 ElseIf ("Multiple".Equals(_CardType)) Then
-                    nBioDataByteSize = Integer.MaxValue
+                    nBioDataByteSize = 0
                 ElseIf ("Android".Equals(_CardType)) Then
                     nBioDataByteSize = 16
                 Else
@@ -271,6 +271,9 @@ Namespace Utility
                 ' the XML will have changed. The method returns 0 on every path, and results come
                 ' back only through userInfo.
                 ifs = New FileStream(fileName, FileMode.Open)
+                If userInfo.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Multiple Then
+                    nBioDataByteSize = CInt(ifs.Length)
+                End If
                 ' The upper bound is size - 1, so the buffer holds exactly the size in bytes. A
                 ' size of 0 gives an empty array.
                 ReDim tmpBinaryData(nBioDataByteSize - 1)
