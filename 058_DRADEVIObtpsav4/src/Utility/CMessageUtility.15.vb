@@ -299,7 +299,7 @@ Namespace Utility
                 End If
 
             Catch ex As Exception
-
+                Throw
             Finally
                 xmlSigDoc = Nothing
                 significanceList = Nothing
