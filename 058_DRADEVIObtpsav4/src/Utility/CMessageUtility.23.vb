@@ -117,9 +117,11 @@ Namespace Utility
                 Else
                     ExternalCertificateInfo.ValidEnd.Second = "0"
                 End If
+                hasData = True
 
             Catch ex As System.Exception
             End Try
+            Return hasData
 
         End Function
 
@@ -166,24 +168,27 @@ Namespace Utility
 
                     convertDateTime = New DateTime(.Year, .Month, _
                             .Day, .Hour, .Minute, .Second)
-                    ' Of the device offset minutes, only "30" is rewritten as a fraction here.
+                    ' The device offset minutes "30", "45" and "15" are rewritten as a fraction here.
                     stMinute = DateTimeSetting.ComDateTime.TimeZone2.Minute
                     If stMinute = "30" Then
                         stMinute = "5"
+                    ElseIf stMinute = "45" Then
+                        stMinute = "75"
+                    ElseIf stMinute = "15" Then
+                        stMinute = "25"
                     End If
                     ' An EAST device offset is subtracted to reach UTC and a WEST offset is added,
                     ' then the local offset is added. Example: device EAST 9 hours, local
                     ' "+01:00", certificate 10:00:00 gives 01:00 UTC and then 02:00 local.
                     If DateTimeSetting.ComDateTime.TimeZone2.GmtDirection.ToUpper = "EAST" Then
                         stHour = String.Format("-{0}.{1}", DateTimeSetting.ComDateTime.TimeZone2.Hour, stMinute)
-                        ' Option Strict Off converts the string to Double implicitly, using the
-                        ' current culture's number format.
-                        convertDateTime = convertDateTime.AddHours(stHour)
-                        convertDateTime = convertDateTime.AddHours(GMT.Replace(":", "."))
+                        ' The string is parsed as Double using the invariant number format.
+                        convertDateTime = convertDateTime.AddHours(Double.Parse(stHour, System.Globalization.CultureInfo.InvariantCulture))
+                        convertDateTime = convertDateTime.AddHours(Double.Parse(GMT.Replace(":", "."), System.Globalization.CultureInfo.InvariantCulture))
                     ElseIf DateTimeSetting.ComDateTime.TimeZone2.GmtDirection.ToUpper = "WEST" Then
                         stHour = String.Format("{0}.{1}", DateTimeSetting.ComDateTime.TimeZone2.Hour, stMinute)
-                        convertDateTime = convertDateTime.AddHours(stHour)
-                        convertDateTime = convertDateTime.AddHours(GMT.Replace(":", "."))
+                        convertDateTime = convertDateTime.AddHours(Double.Parse(stHour, System.Globalization.CultureInfo.InvariantCulture))
+                        convertDateTime = convertDateTime.AddHours(Double.Parse(GMT.Replace(":", "."), System.Globalization.CultureInfo.InvariantCulture))
                     Else
                         Return True
                     End If
