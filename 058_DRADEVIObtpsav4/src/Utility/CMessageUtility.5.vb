@@ -106,16 +106,14 @@ Namespace Utility
 
                         MachineSettingData = New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CMachineSetting
 
-                        ' The path starts with //, so it is evaluated against the whole document,
-                        ' not this Machine. Item(iCount) picks the iCount-th Index in document
-                        ' order, which pairs with the current Machine only while every Machine
-                        ' holds exactly one Index text. Item returns Nothing when iCount is past
-                        ' the end, and the check below absorbs that.
-                        UbiquitousPrintNode = MachineSettingNode.SelectNodes("//Machine/Index/text()", NsMgr).Item(iCount)
+                        ' The path has no leading //, so it is evaluated relative to this Machine.
+                        ' A Machine without an Index gives Nothing, and the check below leaves
+                        ' its Index unset.
+                        UbiquitousPrintNode = MachineSettingNode.SelectSingleNode("Index/text()", NsMgr)
                         If UbiquitousPrintNode IsNot Nothing Then
                             MachineSettingData.Index = UbiquitousPrintNode.Value
                         End If
-                        ' This is the same document-wide lookup as Index. The // before Address
+                        ' This lookup is document-wide, unlike Index. The // before Address
                         ' matches an Address at any depth under a Machine, so each Machine must
                         ' hold exactly one Address text for iCount to line up.
                         UbiquitousPrintNode = MachineSettingNode.SelectNodes("//Machine//Address/text()", NsMgr).Item(iCount)
@@ -126,7 +124,7 @@ Namespace Utility
                         UbiquitousPrintSetting.GroupSetting.MachineSettingList.Add(MachineSettingData)
 
                         ' iCount is the position of the current Machine in document order and
-                        ' feeds the Item lookups above.
+                        ' feeds the Address lookup above.
                         iCount = iCount + 1
 
                     Next
