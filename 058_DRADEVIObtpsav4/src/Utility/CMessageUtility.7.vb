@@ -93,14 +93,11 @@ Namespace Utility
                     td = New DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminInfo.Counter.Parameter.CTotalCounterInfo()
 
 
-                    ' A path starting with "//" searches the whole document even when called on
-                    ' ChildNode. Item(RecordCounter) therefore takes the nth Type in document
-                    ' order. It matches the nth TotalCounter only if every TotalCounter has
-                    ' exactly one Type and one Count. For example, with three TotalCounter
-                    ' elements and the second lacking Count, Item(2) on a two-item list gives
-                    ' Nothing, .Value throws, and the method returns False.
-                    td.Type() = ChildNode.SelectNodes("//TotalCounter/Type/text()", nodeMgr).Item(RecordCounter).Value()
-                    td.Count() = ChildNode.SelectNodes("//TotalCounter/Count/text()", nodeMgr).Item(RecordCounter).Value()
+                    ' Paths are relative to ChildNode, so each TotalCounter supplies its own Type
+                    ' and Count. A missing or empty element passes Nothing to isNullStr for this
+                    ' record only.
+                    td.Type() = isNullStr(ChildNode.SelectSingleNode("Type/text()", nodeMgr))
+                    td.Count() = isNullStr(ChildNode.SelectSingleNode("Count/text()", nodeMgr))
 
                     CounterInfo.TotalCounterInfoList.Add(td)
                     RecordCounter += 1
@@ -114,9 +111,8 @@ Namespace Utility
             End Try
 
 
-            ' This block and the blocks after it follow the same scheme as the total counters: the
-            ' counter restarts at 0, a new list is built, and items are indexed by position across
-            ' the whole document.
+            ' In this block and the blocks after it the counter restarts at 0, a new list is
+            ' built, and items are indexed by position across the whole document.
             Try
                 RecordCounter = 0
                 xmlNodeList = xmlResultDocument.SelectNodes("//UserCounterInfo/CopyCounterList/CopyCounter")
@@ -381,21 +377,19 @@ Namespace Utility
                 For Each ChildNode In xmlNodeList
                     consumable = New DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminInfo.Comsumable.CConsumable()
 
-                    ' Item returns Nothing when RecordCounter is past the end of a list, so
-                    ' isNullStr receives Nothing instead of the loop throwing. A Consumable that
-                    ' lacks one element shifts the later values of that element onto the following
-                    ' records.
-                    consumable.Color = isNullStr(ChildNode.SelectNodes("//Consumable/Color/text()", nodeMgr).Item(RecordCounter))
-                    consumable.Name = isNullStr(ChildNode.SelectNodes("//Consumable/Name/text()", nodeMgr).Item(RecordCounter))
-                    consumable.Type = isNullStr(ChildNode.SelectNodes("//Consumable/Type/text()", nodeMgr).Item(RecordCounter))
-                    consumable.CurrentLevel.LevelPer = isNullStr(ChildNode.SelectNodes("//Consumable/CurrentLevel/LevelPer/text()", nodeMgr).Item(RecordCounter))
-                    consumable.CurrentLevel.LevelState = isNullStr(ChildNode.SelectNodes("//Consumable/CurrentLevel/LevelState/text()", nodeMgr).Item(RecordCounter))
-                    consumable.StartDate.Year = isNullStr(ChildNode.SelectNodes("//Consumable/StartDate/Year/text()", nodeMgr).Item(RecordCounter))
-                    consumable.StartDate.Month = isNullStr(ChildNode.SelectNodes("//Consumable/StartDate/Month/text()", nodeMgr).Item(RecordCounter))
-                    consumable.StartDate.Day = isNullStr(ChildNode.SelectNodes("//Consumable/StartDate/Day/text()", nodeMgr).Item(RecordCounter))
-                    consumable.EndForecast.Year = isNullStr(ChildNode.SelectNodes("//Consumable/EndForecast/Year/text()", nodeMgr).Item(RecordCounter))
-                    consumable.EndForecast.Month = isNullStr(ChildNode.SelectNodes("//Consumable/EndForecast/Month/text()", nodeMgr).Item(RecordCounter))
-                    consumable.EndForecast.Day = isNullStr(ChildNode.SelectNodes("//Consumable/EndForecast/Day/text()", nodeMgr).Item(RecordCounter))
+                    ' Paths are relative to ChildNode, so a missing or empty element passes
+                    ' Nothing to isNullStr for this Consumable only.
+                    consumable.Color = isNullStr(ChildNode.SelectSingleNode("Color/text()", nodeMgr))
+                    consumable.Name = isNullStr(ChildNode.SelectSingleNode("Name/text()", nodeMgr))
+                    consumable.Type = isNullStr(ChildNode.SelectSingleNode("Type/text()", nodeMgr))
+                    consumable.CurrentLevel.LevelPer = isNullStr(ChildNode.SelectSingleNode("CurrentLevel/LevelPer/text()", nodeMgr))
+                    consumable.CurrentLevel.LevelState = isNullStr(ChildNode.SelectSingleNode("CurrentLevel/LevelState/text()", nodeMgr))
+                    consumable.StartDate.Year = isNullStr(ChildNode.SelectSingleNode("StartDate/Year/text()", nodeMgr))
+                    consumable.StartDate.Month = isNullStr(ChildNode.SelectSingleNode("StartDate/Month/text()", nodeMgr))
+                    consumable.StartDate.Day = isNullStr(ChildNode.SelectSingleNode("StartDate/Day/text()", nodeMgr))
+                    consumable.EndForecast.Year = isNullStr(ChildNode.SelectSingleNode("EndForecast/Year/text()", nodeMgr))
+                    consumable.EndForecast.Month = isNullStr(ChildNode.SelectSingleNode("EndForecast/Month/text()", nodeMgr))
+                    consumable.EndForecast.Day = isNullStr(ChildNode.SelectSingleNode("EndForecast/Day/text()", nodeMgr))
 
                     ' A copy is added, so the list does not share the object built on this pass.
                     ConsumableList.Add(consumable.Copy())
