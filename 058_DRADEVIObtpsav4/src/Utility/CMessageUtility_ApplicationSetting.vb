@@ -508,8 +508,8 @@ Namespace Utility
 
             Dim xmlDoc As New XmlDocument
             xmlDoc.XmlResolver = Nothing
-            ' i is shared by both DNS loops and the padding loop below, and it is never reset
-            ' between them.
+            ' i is shared by both DNS loops and the padding loop below. The IPv6 loop goes on
+            ' from where the IPv4 loop stopped.
             Dim i As Integer = 0
 
             Dim dhi As New Device.AdminSetting.Network.Parameter.CDiffieHellmanInfo
@@ -565,7 +565,8 @@ Namespace Utility
 
 
                         ' This loop walks the same Server nodes again, with i continuing from
-                        ' where the first loop stopped.
+                        ' where the first loop stopped, so the document-wide lookups reach the
+                        ' Server elements of Ipv6ServerList, which follow those of ServerList.
                         For Each x As XmlNode In xmlNodeList
                             dnsServer = New Device.AdminSetting.Network.Parameter.CDnsServer
                             dnsServer.Index = isNullStr(x.SelectNodes("//Server/Index/text()", nsmgr).Item(i))
@@ -580,11 +581,11 @@ Namespace Utility
                             i += 1
                         Next
 
-                        i = i
+                        i = .DNSServerList.Count
                         ' Pads DNSServerList with empty entries until i reaches 8. Example: with 2
-                        ' Server elements, both loops leave i at 4, so entries are added for i =
-                        ' 4, 5, 6 and 7, giving 6 in DNSServerList. With 4 or more Server
-                        ' elements, nothing is added.
+                        ' Server elements, i starts at 2, so entries are added for i = 2 to 7,
+                        ' giving 8 in DNSServerList. With 8 or more Server elements, nothing is
+                        ' added.
                         Do While i <= 7
                             dnsServer = New Device.AdminSetting.Network.Parameter.CDnsServer()
                             .DNSServerList.Add(dnsServer.Copy)
