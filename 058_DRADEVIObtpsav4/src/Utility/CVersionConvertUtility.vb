@@ -34,10 +34,12 @@ Namespace Utility
                 target.SendConfiguration.AddressInfo.SmbMode = Nothing
 
                 target.EnableCommunicationSetting = cachedTarget.EnableCommunicationSetting
-                target.FaxConfiguration.FaxCommonMode = Nothing
-                target.FaxConfiguration.FaxSendMode = Nothing
-                target.FaxConfiguration.IfaxMode = Nothing
-                target.FaxConfiguration.NetworkFaxMode = Nothing
+                If target.FaxConfiguration IsNot Nothing Then
+                    target.FaxConfiguration.FaxCommonMode = Nothing
+                    target.FaxConfiguration.FaxSendMode = Nothing
+                    target.FaxConfiguration.IfaxMode = Nothing
+                    target.FaxConfiguration.NetworkFaxMode = Nothing
+                End If
                 '初期値による上書き
                 target.SendConfiguration.NotificationMode = Nothing
                 target.SendConfiguration.EmailInfo = Nothing
@@ -270,7 +272,7 @@ Namespace Utility
                 End Select
 
                 'Faxサブ設定があったら、強制的にconfig設定をオン
-                If "true".Equals(cachedTarget.FaxConfiguration.FaxCommonMode.FaxCapability) Then
+                If cachedTarget.FaxConfiguration.FaxCommonMode IsNot Nothing AndAlso "true".Equals(cachedTarget.FaxConfiguration.FaxCommonMode.FaxCapability) Then
                     target.IsEnableCommunicationSetting = True
                 End If
                 ' NotificationMode and EmailInfo were cleared above and return only from here, so
