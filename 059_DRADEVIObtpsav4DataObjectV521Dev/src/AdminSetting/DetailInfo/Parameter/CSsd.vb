@@ -18,7 +18,7 @@ Namespace AdminSetting.DetailInfo.Parameter
         Private Const SSD_TYPE_1G As String = "1G"
 
         ''' <summary>
-        ''' SsdNothing stands for a type string that is Nothing or empty.
+        ''' SsdNothing stands for a type string that is Nothing, empty or not a known type.
         ''' </summary>
         Public Enum SsdTypeEnum
             Ssd512M
@@ -121,6 +121,8 @@ Namespace AdminSetting.DetailInfo.Parameter
             ElseIf SSD_TYPE_1G.Equals(SsdType) Then
                 Return SsdTypeEnum.Ssd1G
             End If
+
+            Return SsdTypeEnum.SsdNothing
 
         End Function
 #End Region
