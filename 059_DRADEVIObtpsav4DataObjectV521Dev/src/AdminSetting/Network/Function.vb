@@ -865,7 +865,7 @@ Namespace AdminSetting.Network
                 .Comment = Me.Comment
                 .ScanFunction = Me.ScanFunction.Copy
                 .PrintFunction = Me.PrintFunction.Copy
-
+                .myEnable = Me.myEnable
                 .Wins = Me.Wins.Copy
                 .SmbServerSetting = Me.SmbServerSetting.Copy
                 .DirectHosting = Me.DirectHosting
@@ -886,7 +886,7 @@ Namespace AdminSetting.Network
                 If Not Me.Comment.Equals(.Comment) Then Return False
                 If Not Me.ScanFunction.Equals(.ScanFunction) Then Return False
                 If Not Me.PrintFunction.Equals(.PrintFunction) Then Return False
-
+                If Not Me.myEnable.Equals(.myEnable) Then Return False
                 If Not Me.Wins.Equals(.Wins) Then Return False
                 If Not Me.SmbServerSetting.Equals(.SmbServerSetting) Then Return False
                 If Not Me.DirectHosting.Equals(.DirectHosting) Then Return False
