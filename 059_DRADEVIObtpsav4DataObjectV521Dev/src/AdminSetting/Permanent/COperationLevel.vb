@@ -214,7 +214,7 @@ Namespace AdminSetting.Permanent
                 ' Those getters also write "False" into empty fields on both instances.
                 If Not IsMagnificationLock.Equals(.IsMagnificationLock) Then Return False
                 If Not IsOverlayLock.Equals(.IsOverlayLock) Then Return False
-                If Not IsAddressLock.Equals(.IsAddressLock) Then Return False
+                If Not String.Equals(AddressLock, .AddressLock) Then Return False
                 If Not IsDeleteJobLock.Equals(.IsDeleteJobLock) Then Return False
                 If Not IsPriorityJobChangeLock.Equals(.IsPriorityJobChangeLock) Then Return False
                 ' These fields are compared as raw text, so the match is exact and case-sensitive.
