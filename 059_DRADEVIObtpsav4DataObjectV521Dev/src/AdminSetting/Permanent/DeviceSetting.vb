@@ -687,8 +687,8 @@ Namespace AdminSetting.Permanent
             ' Enable holds True/False text, not On/Off, because IsEnable converts it with CBool
             ' and CStr rather than comparing with COMMON_ON.
             myEnable = "False"
-            myCharSet = "CharSet_us_ascii"
-            myMaxResolutionSetting = "MaxResolutionSetting_SuperFine"
+            myCharSet = CharSet_us_ascii
+            myMaxResolutionSetting = MaxResolutionSetting_SuperFine
             myMdnDsn = New Parameter.CMdnDsn
             myFileSize = "0"
             myReport = New Parameter.CIfaxPermanentReport
