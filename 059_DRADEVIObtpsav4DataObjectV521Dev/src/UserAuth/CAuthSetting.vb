@@ -451,6 +451,20 @@ EndCheckPublicUser:
 							Return EAuthMode.MiddleServer
 
 						Case "DeviceAndExtServer"
+							Select Case TrackMode.TrackType
+								Case "None"
+									Return EAuthMode.DeviceServer
+
+								Case "AccountPassword", "UserSelect"
+									Return EAuthMode.DeviceServerTrack
+
+								Case "OnWithUserAuthentication"
+									Return EAuthMode.DeviceServerTrackWith
+
+								Case Else
+									Return EAuthMode.ErrorMode
+
+							End Select
 
 						Case Else
 							Return EAuthMode.ErrorMode
