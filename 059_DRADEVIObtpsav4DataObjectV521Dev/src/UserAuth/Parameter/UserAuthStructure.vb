@@ -910,8 +910,8 @@ Namespace UserAuth.Parameter
                 ' converts to neither a Boolean nor a number, such as "On", throws
                 ' InvalidCastException here.
                 If IsListOn.Equals(.IsListOn) = False Then Return False
-                ' ExtServerAllocation is copied but not compared, so two instances that differ
-                ' only there are Equal.
+                ' ExtServerAllocation is compared as text, like AssignedAuthUser.
+                If ExtServerAllocation.Equals(.ExtServerAllocation) = False Then Return False
                 If AssignedAuthUser.Equals(.AssignedAuthUser) = False Then Return False
                 If IsPublicUser.Equals(.IsPublicUser) = False Then Return False
                 If PublicUserDefaultLogin.Equals(.PublicUserDefaultLogin) = False Then Return False
