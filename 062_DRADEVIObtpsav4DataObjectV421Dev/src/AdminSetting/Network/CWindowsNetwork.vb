@@ -181,6 +181,7 @@ Public Class CWindowsNetwork
                 .PrintFunction = PrintFunction.Copy
                 .Wins = Wins.Copy
                 .DirectHosting = DirectHosting
+                .IsEnable = IsEnable
             End With
 
             Copy = cpy
@@ -221,6 +222,10 @@ Public Class CWindowsNetwork
                 End If
 
                 If DirectHosting.Equals(.DirectHosting) = False Then
+                    Return False
+                End If
+
+                If IsEnable <> .IsEnable Then
                     Return False
                 End If
 
