@@ -151,13 +151,20 @@ Public Class CBackupDataFactory
                 End If
 
                 ' Order matters: the old file is moved aside before the temp file takes its name,
-                ' and it is deleted only after that move succeeds. Errors here are ignored and do
-                ' not change the result.
+                ' and it is deleted only after that move succeeds. A failed swap puts the old file
+                ' back where possible and makes the result False.
                 If bHit Then
                     If Not _FileName.Equals(strTempFName) Then
                         Dim saveFileName As String = strTempFName + ".b"
+                        bSuccess = False
                         System.IO.File.Move(_FileName, saveFileName)
-                        System.IO.File.Move(strTempFName, _FileName)
+                        Try
+                            System.IO.File.Move(strTempFName, _FileName)
+                        Catch
+                            System.IO.File.Move(saveFileName, _FileName)
+                            Throw
+                        End Try
+                        bSuccess = True
                         System.IO.File.Delete(saveFileName)
                     End If
                 End If
@@ -189,7 +196,7 @@ Public Class CBackupDataFactory
             Return strTempFName
         End If
 
-        getFName = IO.Path.GetFileName(IO.Path.GetTempFileName)
+        getFName = IO.Path.GetRandomFileName()
         getDir = IO.Path.GetDirectoryName(strFileName)
         strTempFName = getDir + Path.DirectorySeparatorChar + getFName
         ' Clears any file of that name in the target directory before writing starts.
