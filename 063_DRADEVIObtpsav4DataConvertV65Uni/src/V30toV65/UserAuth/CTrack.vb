@@ -31,9 +31,9 @@ Namespace V30toV65.UserAuth
             Dim convIndex As Integer = 0
 
             With destList
-                ' Only runs when intStartIndex is before the last index. Starting at the last
-                ' entry or later copies nothing and returns 0.
-                If intStartIndex < (.Count - 1) Then
+                ' Only runs when intStartIndex is at or before the last index. Starting past the
+                ' last entry copies nothing and returns 0.
+                If intStartIndex <= (.Count - 1) Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -56,6 +56,7 @@ Namespace V30toV65.UserAuth
                                 ' the nth matching source record lands in the nth modified
                                 ' destination entry.
                                 Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If convIndex >= intIdxCounter Then Exit For
                                     ConvertItem(item, .Item(intIdxArray(convIndex)))
                                     convIndex += 1
                             End Select
