@@ -46,7 +46,7 @@ Namespace V31toV65.UserAuth
             Dim intCount As Integer = 0
 
             With destList
-                If intStartIndex >= .Count - 1 Then
+                If intStartIndex >= .Count Then
                     ' intStartIndex is out of range
                     Return 0
                 End If
@@ -79,6 +79,7 @@ Namespace V31toV65.UserAuth
                                  DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' At now, BlankForEdit or BlankForNew or New flag is set,
                                 '  it treats as new copy device.
+                                If intCount >= intTargetCount Then Exit For
                                 ConvertItem(item, .Item(intLoopIndex(intCount)))
                                 intCount += 1
                             Case Else
