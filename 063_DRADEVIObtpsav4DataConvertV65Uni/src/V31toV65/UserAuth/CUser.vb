@@ -61,9 +61,9 @@ Namespace V31toV65.UserAuth
 
             ' --- 更新部分 ---
             listUp = destList
-            ' When intStartIndex is the last index or beyond, nothing is scanned or changed and 0
+            ' When intStartIndex is beyond the last index, nothing is scanned or changed and 0
             ' is returned.
-            If intStartIndex < listUp.Count - 1 Then
+            If intStartIndex <= listUp.Count - 1 Then
                 ' ***** Index 見出し *****
                 For intRow = intStartIndex To listUp.Count - 1
                     ' Add and Replace have empty Case bodies, so they fall through to the slot
@@ -93,6 +93,7 @@ Namespace V31toV65.UserAuth
                             , V31Device.Common.CEnumDefine.EEditFlag.Modified _
                             , V31Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' ***** Field *****
+                                If intCount >= intEmpCount Then Exit For
                                 ConvertItem(item, listUp(empList(intCount)), oAppOption)
                                 intCount += 1
                         End Select
