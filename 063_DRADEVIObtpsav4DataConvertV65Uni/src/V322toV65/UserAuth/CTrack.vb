@@ -41,9 +41,9 @@ Public Class CTrack
         jj = 0
         Dim intMoveCnt As Integer = 0
         With destList
-            ' Scanning happens only when intStartIndex is below the last index. With 6 items, a
-            ' start of 5 or more scans nothing and the function returns zero.
-            If intStartIndex < (.Count - 1) Then
+            ' Scanning happens only when intStartIndex is at or below the last index. With 6 items, a
+            ' start of 6 or more scans nothing and the function returns zero.
+            If intStartIndex <= (.Count - 1) Then
                 For ii = intStartIndex To .Count - 1
                     ' Only entries already marked MODIFY or DEL are reused as targets. Their
                     ' positions are recorded in order. For example, with intStartIndex 2 and flags
@@ -61,9 +61,8 @@ Public Class CTrack
                 Next
                 If jj > 0 Then ' Move the moveable item only
                     ' Source items marked DEL, MODIFY or NONE each take the next recorded slot in
-                    ' order. Any other flag is skipped and uses no slot. There must be at least as
-                    ' many recorded slots as such source items, or arrIndex(intMoveCnt) is indexed
-                    ' past its end.
+                    ' order. Any other flag is skipped and uses no slot. Such source items beyond
+                    ' the recorded slots are not written.
                     For Each item As DataObjectV322.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
                             Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted _
@@ -72,6 +71,7 @@ Public Class CTrack
 
                                 ' The destination item is non-Nothing, so ConvertItem fills it in
                                 ' place and the returned reference is not needed.
+                                If intMoveCnt >= jj Then Exit For
                                 UserAuth.CTrack.ConvertItem(item, .Item(arrIndex(intMoveCnt)), IsMonochrome)
                                 intMoveCnt = intMoveCnt + 1
                             Case Else
