@@ -36,9 +36,9 @@ Public Class CUser
         With destList
             count = 0
             k = 0
-            ' Works only when intStartIndex is below the last index of destList. Otherwise nothing
-            ' is converted and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            ' Works only when intStartIndex is at or below the last index of destList. Otherwise
+            ' nothing is converted and 0 is returned.
+            If intStartIndex <= .Count - 1 Then
                 ' Collects, in list order, the indexes of destination rows flagged Create or
                 ' Update. Only these rows get overwritten. For example, flags Read, Create, Update
                 ' from index 0 give iRows = {1, 2}.
@@ -56,9 +56,9 @@ Public Class CUser
                         Select Case entryData.EditFlag
                             Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Source entries with flag Decide, Read or Update are paired, in
-                                ' order, with the destination rows collected in iRows. If there
-                                ' are more such source entries than collected rows, iRows(count)
-                                ' goes past its end and throws.
+                                ' order, with the destination rows collected in iRows. Such
+                                ' source entries beyond the collected rows are not written.
+                                If count >= k Then Exit For
                                 ConvertItem(entryData, .Item(iRows(count)), oAppOption)
                                 count += 1
                         End Select
