@@ -48,7 +48,7 @@ Namespace V345toV65.UserAuth
 
             With destList
                 ' コピー先(新データ)の追加幅を取得
-                If intStartIndex >= .Count - 1 Then
+                If intStartIndex > .Count - 1 Then
                     Exit Function
                 End If
                 For i = intStartIndex To .Count - 1
@@ -72,6 +72,7 @@ Namespace V345toV65.UserAuth
                                 ' or _Update overwrites the nth collected destination entry. With
                                 ' targets at 2 and 5, the first such source item goes to 2 and the
                                 ' second to 5.
+                                If destIndex >= indexCount Then Exit For
                                 ConvertItem(item, .Item(tempIndex(destIndex)), IsMonochrome)
                                 destIndex += 1
                         End Select
