@@ -33,8 +33,8 @@ Namespace V34toV65.UserAuth
             Dim sourceItem As DataObjectV34.Device.UserAuth.CTrackInfo
 
             With destList
-                ' Nothing is copied and 0 is returned unless intStartIndex is below .Count - 1.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is copied and 0 is returned unless intStartIndex is at most .Count - 1.
+                If intStartIndex <= .Count - 1 Then
                     For iCnt = intStartIndex To .Count - 1
                         ' The empty Changed and Added arms fall out of the Select, so only those
                         ' entries are recorded; any other flag skips to the next entry.
@@ -68,6 +68,9 @@ Namespace V34toV65.UserAuth
                             ' the nth recorded position. For example, with intStartIndex 2 and
                             ' flags Added, Unchanged, Changed, Added at 2 to 5, the positions are
                             ' 2, 4 and 5.
+                            If iRet >= iIdx Then
+                                Exit For
+                            End If
                             ConvertItem(sourceItem, .Item(iArray(iRet)))
                             iRet += 1
                         Next
