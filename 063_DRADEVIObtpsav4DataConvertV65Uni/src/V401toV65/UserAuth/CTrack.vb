@@ -30,9 +30,9 @@ Namespace V401toV65.UserAuth
             Dim target_count As Integer = 0
             Dim i_current As Integer = 0
             With destList
-                ' Runs only when the start index is below the last index of destList; otherwise
+                ' Runs only when the start index is at or below the last index of destList; otherwise
                 ' nothing is copied and 0 is returned.
-                If (intStartIndex < .Count - 1) Then
+                If (intStartIndex <= .Count - 1) Then
                     ' Collects, in order, the indices of destination items flagged Add or Update.
                     ' These are the slots that source items are written into.
                     For i = intStartIndex To .Count - 1
@@ -49,10 +49,11 @@ Namespace V401toV65.UserAuth
                     If target_count > 0 Then
                         ' Source items flagged None, Delete or All overwrite the collected slots
                         ' in order. If more source items qualify than there are slots,
-                        ' target_index(i_current) throws.
+                        ' the copy stops once every slot is filled.
                         For Each sourceItem As CTrackInfo In sourceList
                             Select Case sourceItem.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                                    If i_current >= target_count Then Exit For
                                     ConvertItem(sourceItem, .Item(target_index(i_current)))
                                     i_current = i_current + 1
                             End Select
