@@ -36,9 +36,9 @@ Public Class CTrack
 
         Dim saveCnt As Integer = 0
         With destList
-            ' Does nothing and returns 0 unless intStartIndex is below the last index; for
-            ' example, with Count 5 and start 4 the list is left untouched.
-            If intStartIndex < .Count - 1 Then
+            ' Does nothing and returns 0 unless intStartIndex is at or below the last index; for
+            ' example, with Count 5 and start 5 the list is left untouched.
+            If intStartIndex <= .Count - 1 Then
                 ' Records, in order, the indexes of destination entries from intStartIndex on that
                 ' are flagged NewAdd or Update.
                 For i = intStartIndex To .Count - 1
@@ -51,11 +51,12 @@ Public Class CTrack
                 Next
                 If saveCount > 0 Then
                     ' Source entries marked NoEdit, Update or Delete overwrite the saved slots one
-                    ' by one in list order, so pairing is by position only. The number of such
-                    ' entries must not exceed saveCount, or saveIndexes is indexed past its end.
+                    ' by one in list order, so pairing is by position only. Such entries beyond
+                    ' saveCount are not written.
                     For Each item As DataObjectV40.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
                             Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                If saveCnt >= saveCount Then Exit For
                                 ConvertItem(item, .Item(saveIndexes(saveCnt)))
                                 saveCnt += 1
                         End Select
