@@ -37,9 +37,9 @@ Namespace V40toV65.UserAuth
             Dim intUpdateCounter As Integer = 0
 
             With destList
-                ' Nothing is touched and 0 is returned unless at least two rows lie from
+                ' Nothing is touched and 0 is returned unless at least one row lies from
                 ' intStartIndex to the end.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     '追加対象行を求めます。
                     For i = intStartIndex To .Count - 1
                         ' This collects, in order, the indices of rows flagged ADD or CHANGE. Only
@@ -57,11 +57,11 @@ Namespace V40toV65.UserAuth
                     If intCounter > 0 Then
                         ' Qualifying source rows (ADD, CHANGE or NONE) are paired by position with
                         ' the collected rows, so the third such source row fills the third ADD or
-                        ' CHANGE row. The source must not hold more qualifying rows than
-                        ' intCounter.
+                        ' CHANGE row. Qualifying rows beyond intCounter are not written.
                         For Each item As DataObjectV40.Device.UserAuth.CUserInfo In sourceList
                             Select Case item.EditFlag
                                 Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                                    If intUpdateCounter >= intCounter Then Exit For
                                     ConvertItem(item, .Item(intTargetIndices(intUpdateCounter)), oAppOption)
                                     intUpdateCounter = intUpdateCounter + 1
                             End Select
