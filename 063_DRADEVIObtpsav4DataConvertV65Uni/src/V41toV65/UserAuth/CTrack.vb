@@ -49,9 +49,9 @@ Namespace V41toV65.UserAuth
             Dim idx As Integer = 0
 
             With destList
-                ' Slots are only scanned when the start index is below the last index. For
-                ' example, with 5 slots a start index of 4 moves nothing and returns 0.
-                If intStartIndex < (.Count - 1) Then
+                ' Slots are only scanned when the start index is within the list. For
+                ' example, with 5 slots a start index of 5 moves nothing and returns 0.
+                If intStartIndex <= (.Count - 1) Then
                     For ii = intStartIndex To .Count - 1
                         ' 登録以外の場合
                         If .Item(ii).EditFlag <> DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended _
@@ -66,8 +66,7 @@ Namespace V41toV65.UserAuth
                     Next
                     If destIndexCount > 0 Then
                         ' Each ADD, DATA or REVERT source item takes the next free slot in order.
-                        ' The source must not hold more such items than there are free slots, or
-                        ' intIndexes(idx) goes past the end of the array.
+                        ' Such items beyond the free slots are not written.
                         For Each trackInfoItem As DataObjectV41.Device.UserAuth.CTrackInfo In sourceList
                             ' トラック情報がすべて登録として来る
                             Select Case trackInfoItem.EditFlag
@@ -75,6 +74,7 @@ Namespace V41toV65.UserAuth
                                         DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                         DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' 変換
+                                    If idx >= destIndexCount Then Exit For
                                     CTrack.ConvertItem(trackInfoItem, .Item(intIndexes(idx)))
                                     idx = idx + 1
                                 ' MODIFY and DELETE items are skipped and do not use up a slot, so
