@@ -47,9 +47,9 @@ Namespace V421toV65.UserAuth
             Dim ichgIdx As Integer() = Nothing
             Dim intCount As Integer = 0
             With destList
-                ' Destination entries are scanned only when intStartIndex is below the last index.
+                ' Destination entries are scanned only when intStartIndex is not past the last index.
                 ' Otherwise nothing is written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For idx As Integer = intStartIndex To .Count - 1
                         Select Case .Item(idx).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -72,7 +72,9 @@ Namespace V421toV65.UserAuth
                                      DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The destination entry is updated in place, so the return
-                                    ' value is not needed here.
+                                    ' value is not needed here. Once every collected slot is
+                                    ' filled, the remaining source items are not transferred.
+                                    If intCount >= ichgCnt Then Exit For
                                     ConvertItem(item, .Item(ichgIdx(intCount)), IsMonochrome)
                                     intCount += 1
                             End Select
