@@ -75,6 +75,7 @@ Namespace V422toV65.UserAuth
                         ' free slots in ascending index order, the first qualifying source item
                         ' into the lowest free slot. Other source items use no slot.
                         For Each sourceItem As DataObjectV422.Device.UserAuth.CTrackInfo In sourceList
+                            If inputCount >= indexListCount Then Exit For
                             Select Case sourceItem.EditFlag
                                 Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                         DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, _
