@@ -39,7 +39,7 @@ Namespace V42toV65.UserAuth
 			With destList
 				' 配列の適正チェック
 				' 記録先の編集状態と追加されるデータをチェック。更新＆追加の回数分を配列数に設定
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
 							Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -59,13 +59,13 @@ Namespace V42toV65.UserAuth
 						Dim destItem As DataObjectV65.Device.UserAuth.CTrackInfo
 						' Source items flagged Original, Delete or Update each take the next
 						' collected slot in order. Other flags are skipped and do not use a slot.
-						' There must be at least as many marked destination entries as such source
-						' items.
+						' Such source items beyond the marked destination entries are not written.
 						For Each sourceItem As DataObjectV42.Device.UserAuth.CTrackInfo In sourceList
 							Select Case sourceItem.EditFlag
 								Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
 									 DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted, _
 									 DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+									If detailCount >= detailCountMax Then Exit For
 									destItem = .Item(ownerIndexList(detailCount))
 									ConvertItem(sourceItem, destItem, IsMonochrome)
 									detailCount += 1
