@@ -46,9 +46,9 @@ Public Class CUser
         Dim sourceItem As DataObjectV42.Device.UserAuth.CUserInfo
 
         With destList
-            ' The merge runs only when intStartIndex is below .Count - 1. Otherwise nothing is
+            ' The merge runs only when intStartIndex is below .Count. Otherwise nothing is
             ' written and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered, _
@@ -70,6 +70,7 @@ Public Class CUser
                                  DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Converts into the existing dest object, so nothing is added to
                                 ' the list. Targets are used in ascending index order.
+                                If itemCnt >= pointerCnt Then Exit For
                                 ConvertItem(sourceItem, .Item(pointerlist(itemCnt)), oAppOption)
                                 itemCnt += 1
                         End Select
