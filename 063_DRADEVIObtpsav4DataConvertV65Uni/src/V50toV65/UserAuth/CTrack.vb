@@ -46,6 +46,7 @@ Public Class CTrack
                                 ' value of ConvertItem is not needed here.
                                 userauth.CTrack.ConvertItem(item, .Item(intArray(intCnt)), IsMonochrome)
                                 intCnt += 1
+                                If intCnt >= intCnt2 Then Exit For
                         End Select
                     Next
                 End If
