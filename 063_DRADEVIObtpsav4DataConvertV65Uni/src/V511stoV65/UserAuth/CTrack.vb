@@ -36,9 +36,9 @@ Namespace V511stoV65.UserAuth
             Dim intConvertedIndex As Integer = 0
 
             With destList
-                ' The scan runs only when intStartIndex is below .Count - 1. Otherwise nothing is
+                ' The scan runs only when intStartIndex is below .Count. Otherwise nothing is
                 ' converted and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         'Edit Flag Check
                         Select Case .Item(i).EditFlag
@@ -66,6 +66,7 @@ Namespace V511stoV65.UserAuth
                                     CTrack.ConvertItem(item, .Item(intArray(intConvertedIndex)), IsMonochrome)
 
                                     intConvertedIndex += 1
+                                    If intConvertedIndex >= intEditCount Then Exit For
                             End Select
                         Next
                     End If
