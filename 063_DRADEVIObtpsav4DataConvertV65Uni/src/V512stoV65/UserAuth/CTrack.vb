@@ -31,7 +31,7 @@ Public Class CTrack
         Dim n As Integer = 0
         Dim tmp() As Integer = Nothing
         Dim z As Integer = 0
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex < destList.Count Then
             For i = intStartIndex To destList.Count - 1
                 Select Case destList(i).EditFlag
                     Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -56,6 +56,7 @@ Public Class CTrack
                             ' example, with slots {2, 5}, the first source entry flagged NOCHANGE,
                             ' DELETE or UPDATE fills destList(2) and the second fills destList(5).
                             ' Source entries flagged CREATE are skipped and use no slot.
+                            If z >= n Then Exit For
                             CTrack.ConvertItem(List, destList(tmp(z)), IsMonochrome)
                             z = z + 1
                     End Select
