@@ -55,7 +55,7 @@ Namespace V515stoV65.UserAuth
             Dim i As Integer
 
             '移行先にデータが存在する場合はデータが存在する所までスキップする
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 With destList
                     ' Collects, in list order, the indexes of slots flagged Modify or Delete. Only
                     ' these slots receive converted data.
@@ -90,6 +90,7 @@ Namespace V515stoV65.UserAuth
                                  DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The existing slot object is filled in place, so the return value
                                 ' is not needed here.
+                                If MoveCount >= ItemCount Then Exit For
                                 ConvertItem(item, destList(MoveNo(MoveCount)), IsMonochrome)
                                 ' The count returned is the number of slots filled.
                                 MoveCount = MoveCount + 1
