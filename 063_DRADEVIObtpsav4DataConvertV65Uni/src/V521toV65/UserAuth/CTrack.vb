@@ -32,9 +32,9 @@ Namespace V521toV65.UserAuth
             'DB上で既存のデータのうち、EditFlagが（2:)修正、（4:）物理削除のもの
             'を編集対象とする
             With destList
-                ' Nothing is edited, and 0 is returned, unless intStartIndex is below the last
+                ' Nothing is edited, and 0 is returned, unless intStartIndex is at most the last
                 ' index of destList.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' Only existing rows marked for update or physical delete can be
                         ' overwritten. All other rows keep their stored values.
@@ -62,6 +62,7 @@ Namespace V521toV65.UserAuth
                                 ' slot.
                                 Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
                                     '編集対象箇所に対して変換済み請求情報格納
+                                    If MatchCount >= Count Then Exit For
                                     ConvertItem(sourceItem, .Item(arrDestItem(MatchCount)), IsMonochrome)
                                     MatchCount += 1
                             End Select
