@@ -50,7 +50,7 @@ Namespace V61toV65.UserAuth
       With destList
 
         ''変換先のインデクス位置確認
-        If (intStartIndex < .Count - 1) Then
+        If (intStartIndex < .Count) Then
 
           ' Collects the indexes of destination items flagged eAdd or eChange, in ascending order.
           ' These are the only slots that source items are written into.
@@ -91,6 +91,7 @@ Namespace V61toV65.UserAuth
                   ConvertItem(srcObj, .Item(intControlID(intSetCount)), IsMonochrome)
 
                   intSetCount += 1
+                  If intSetCount >= intGetCount Then Exit For
               End Select
             Next srcObj
           End If
