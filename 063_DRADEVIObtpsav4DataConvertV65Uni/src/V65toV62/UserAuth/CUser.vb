@@ -32,9 +32,9 @@ Namespace V65toV62.UserAuth
             Dim EditItem As DataObjectV65.Device.UserAuth.CUserInfo
 
             With destList
-                ' Nothing is done and 0 is returned unless intStartIndex is below the last index,
-                ' so a start at the final slot or beyond changes no slot.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is done and 0 is returned unless intStartIndex is at or below the last
+                ' index, so a start beyond the final slot changes no slot.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted, _
@@ -56,10 +56,10 @@ Namespace V65toV62.UserAuth
                                      DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' Overwrites the next collected slot in place, so the return
-                                    ' value of ConvertItem is not needed here. The number of
-                                    ' source items flagged NONE, ADD_ONLY or EDIT_ONLY must not
-                                    ' exceed the number of collected slots, because each one reads
-                                    ' one more entry of intEditIndex1.
+                                    ' value of ConvertItem is not needed here. Once every
+                                    ' collected slot is used, the loop stops and the remaining
+                                    ' source items flagged NONE, ADD_ONLY or EDIT_ONLY are left.
+                                    If intEditIndex2 >= intEditIndexCnt1 Then Exit For
                                     ConvertItem(EditItem, .Item(intEditIndex1(intEditIndex2)), oAppOption)
                                     intEditIndex2 += 1
                                 Case Else
