@@ -201,6 +201,9 @@ Namespace Address
 			' An entry is counted once even when both CertificationData and SmimeSetting.CertData
 			' are set, because the second check is an ElseIf.
 			For Each addr As CAbbr In Me.List
+				If addr.EditFlag = EEditFlag.NotRegistered OrElse addr.IsError() Then
+					Continue For
+				End If
 				If Not addr.SendConfiguration.AddressInfo.CertificationData Is Nothing AndAlso addr.SendConfiguration.AddressInfo.CertificationData.Length > 0 Then
 					nCount = nCount + 1
 				ElseIf Not addr.SendConfiguration.AddressInfo.SmimeSetting.CertData Is Nothing AndAlso addr.SendConfiguration.AddressInfo.SmimeSetting.CertData.Length > 0 Then
