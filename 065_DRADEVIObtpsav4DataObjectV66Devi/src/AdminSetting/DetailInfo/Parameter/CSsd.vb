@@ -64,6 +64,8 @@ Namespace AdminSetting.DetailInfo.Parameter
                 Return SsdTypeEnum.Ssd512M
             ElseIf "1G".Equals(m_SsdType) Then
                 Return SsdTypeEnum.Ssd1G
+            Else
+                Return SsdTypeEnum.SsdNothing
             End If
 
         End Function
