@@ -85,8 +85,8 @@ Namespace AdminSetting.Network
                 End If
             Next
 
-            ' No match also yields 0, the same value as a match on the first entry.
-            Return 0
+            ' No match yields -1, as IndexOf does.
+            Return -1
         End Function
 
         ''' <summary>
