@@ -536,9 +536,8 @@ Namespace AdminSetting.Network
             Dim newObj As New CFtpd
             With newObj
                 .Enable = Enable
-                ' Unlike Proxy in CFtpClient, this part is assigned as it is, without calling
-                ' Copy.
-                .FtpPrintPasswordChange = FtpPrintPasswordChange
+                ' As with Proxy in CFtpClient, this part is duplicated through its own Copy.
+                .FtpPrintPasswordChange = FtpPrintPasswordChange.Copy
                 .PortCommandSecurity = PortCommandSecurity
                 .CommandProhibition = CommandProhibition
             End With
