@@ -50,8 +50,8 @@ Namespace AdminSetting.Permanent
         Public Const FUNC_COMMON_OFF As String = "Off"
 
         ''' <summary>
-        ''' IsAddressLock and Equals read AddressLock through CBool, which accepts only Boolean text
-        ''' or numbers.
+        ''' IsAddressLock and Equals accept these values as well as the Boolean text or numbers that
+        ''' CBool reads.
         ''' </summary>
         Public Const AddressLock_Allow As String = "Allow"
         Public Const AddressLock_FixedAdmin As String = "FixedAdminAddr"
@@ -277,7 +277,11 @@ Namespace AdminSetting.Permanent
                     Return False
                 End If
 
-                If Not Me.IsAddressLock.Equals(.IsAddressLock) Then
+                If IsAddressLockNamedValue(Me.AddressLock) OrElse IsAddressLockNamedValue(.AddressLock) Then
+                    If Not String.Equals(Me.AddressLock, .AddressLock) Then
+                        Return False
+                    End If
+                ElseIf Not Me.IsAddressLock.Equals(.IsAddressLock) Then
                     Return False
                 End If
 
@@ -401,12 +405,21 @@ Namespace AdminSetting.Permanent
                 If (myAddressLock = Nothing) OrElse (myAddressLock.Length = 0) Then
                     myAddressLock = False
                 End If
+                If IsAddressLockNamedValue(myAddressLock) Then
+                    Return Not myAddressLock.Equals(AddressLock_Allow)
+                End If
                 Return CBool(myAddressLock)
             End Get
             Set(ByVal Value As Boolean)
                 myAddressLock = CStr(Value)
             End Set
         End Property
+
+        Private Shared Function IsAddressLockNamedValue(ByVal strValue As String) As Boolean
+            Return String.Equals(strValue, AddressLock_Allow) OrElse _
+                String.Equals(strValue, AddressLock_FixedAdmin) OrElse _
+                String.Equals(strValue, AddressLock_PriorityUser)
+        End Function
 
         <XmlIgnore()> _
         Public Property IsAddressLock_Permission() As Boolean
