@@ -272,6 +272,12 @@ Namespace AdminSetting.Permanent.Parameter
                 If Me.SelectFunction.Equals(.SelectFunction) = False Then
                     Return False
                 End If
+                If Me.Application.Equals(.Application) = False Then
+                    Return False
+                End If
+                If Me.CopySetting.Equals(.CopySetting) = False Then
+                    Return False
+                End If
                 If Me.ScanFax.Equals(.ScanFax) = False Then
                     Return False
                 End If
@@ -288,6 +294,9 @@ Namespace AdminSetting.Permanent.Parameter
                     Return False
                 End If
                 If Me.ScanFaxProgramIconId.Equals(.ScanFaxProgramIconId) = False Then
+                    Return False
+                End If
+                If Me.OpenapiAppliName.Equals(.OpenapiAppliName) = False Then
                     Return False
                 End If
                 If Me.OpenapiAppliListIconId.Equals(.OpenapiAppliListIconId) = False Then
