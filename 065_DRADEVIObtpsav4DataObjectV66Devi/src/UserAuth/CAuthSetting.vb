@@ -314,10 +314,11 @@ Namespace UserAuth
                 .ExtensionServerEditFlag = Me.ExtensionServerEditFlag
                 .JobExecutionEditFlag = Me.JobExecutionEditFlag
                 .AlternateServerEditFlag = Me.AlternateServerEditFlag
+                .ServerDetailEditFlag = Me.ServerDetailEditFlag
+                .ServerDownEditFlag = Me.ServerDownEditFlag
 
             End With
-            ' ServerDetailEditFlag and ServerDownEditFlag are not assigned above. The copy starts
-            ' them at Registered.
+            ' ServerDetailEditFlag and ServerDownEditFlag are copied above as well.
             Return objInfo
         End Function
 #End Region
@@ -699,7 +700,7 @@ Namespace UserAuth
                                 Return EAuthMode.ErrorMode
                         End Select
 
-                    Case "DeviceAndServer"
+                    Case "DeviceAndServer", "DeviceAndExtServer"
                         Select Case Me.TrackMode.TrackType
                             Case "None"
                                 Return EAuthMode.DeviceServer
@@ -713,7 +714,6 @@ Namespace UserAuth
 
                     Case "MiddleServer"
                         Return EAuthMode.MiddleServer
-                    Case "DeviceAndExtServer"
                     Case Else
                         Return EAuthMode.ErrorMode
                 End Select
