@@ -133,8 +133,12 @@ Public Class CBiometricPlugin
         If (keyPSDAV2 Is Nothing) Then
             Return ""
         End If
-        Dim sRet As String = _
-                Convert.ToString(keyPSDAV2.GetValue("AU101Path"))
+        Dim sRet As String
+        Try
+            sRet = Convert.ToString(keyPSDAV2.GetValue("AU101Path"))
+        Finally
+            keyPSDAV2.Close()
+        End Try
         Return sRet
     End Function
 
@@ -172,13 +176,17 @@ Public Class CBiometricPlugin
         ' Tag is the only channel to the plugin form. It carries the input hashtable in, and on OK
         ' it carries whatever the plugin left there back out.
         pluginForm.Tag = m_AuthData
-        If pluginForm.ShowDialog(parent) = DialogResult.OK Then
-            ' m_AuthData is replaced only when the dialog returns OK. On any other result it keeps
-            ' the input the caller set.
-            m_AuthData = pluginForm.Tag
-        Else
-            Return False
-        End If
+        Try
+            If pluginForm.ShowDialog(parent) = DialogResult.OK Then
+                ' m_AuthData is replaced only when the dialog returns OK. On any other result it keeps
+                ' the input the caller set.
+                m_AuthData = pluginForm.Tag
+            Else
+                Return False
+            End If
+        Finally
+            pluginForm.Dispose()
+        End Try
         Return True
     End Function
 
