@@ -102,6 +102,7 @@ Public Class CBiometricPlugin2
         End If
         Dim sRet As String = _
                 Convert.ToString(keyPSDAV2.GetValue("AU102Path"))
+        keyPSDAV2.Close()
         Return sRet
     End Function
 
@@ -171,7 +172,7 @@ Public Class CBiometricPlugin2
             Next count
             ' When every attempt fails the loop leaves count at MAX_RETRY + 1. The started
             ' wrapper is then killed.
-            If (count >= MAX_RETRY) Then
+            If (count > MAX_RETRY) Then
                 proc.Kill()
                 parent.Enabled = True
                 Return False
@@ -199,7 +200,10 @@ Public Class CBiometricPlugin2
             Return result
         Catch ex As Exception
             If Not proc Is Nothing Then
-                proc.Kill()
+                Try
+                    proc.Kill()
+                Catch
+                End Try
                 parent.Enabled = True
             End If
             Return False
@@ -207,6 +211,9 @@ Public Class CBiometricPlugin2
             ' Always unregistered, so a later call can register a new client channel.
             If Not mCcc Is Nothing Then
                 ChannelServices.UnregisterChannel(mCcc)
+            End If
+            If Not proc Is Nothing Then
+                proc.Dispose()
             End If
         End Try
     End Function
