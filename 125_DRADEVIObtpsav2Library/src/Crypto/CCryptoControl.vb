@@ -80,6 +80,7 @@ Public Class CCryptoControl
 
         Catch ex As Exception
             ''error
+            Throw
         Finally
             Try '' byte配列cryncryptoに内容を消す
                 Array.Clear(vbyData, 0, vbyData.Length)
@@ -166,6 +167,7 @@ Public Class CCryptoControl
 
         Catch ex As Exception
             ''error
+            Throw
         Finally
             Try '' byte配列cryncryptoに内容を消す
                 If Not vbyData Is Nothing Then
@@ -304,6 +306,7 @@ Public Class CCryptoControl
             outStream.Position = 0
         Catch ex As Exception
             ' error
+            Throw
         Finally
             Try
                 If (Not (objAlg) Is Nothing) Then
