@@ -44,6 +44,7 @@ Public Class CFcfCampusCardPlugin
             Return ""
         Else
             targetFilePath = Convert.ToString(pathReg.GetValue(KEY_NAME))
+            pathReg.Close()
             Return targetFilePath
         End If
     End Function
@@ -118,6 +119,7 @@ Public Class CFcfCampusCardPlugin
 
         Catch e As Exception
             'ログ
+            Return False
         Finally
             asm = Nothing
         End Try
