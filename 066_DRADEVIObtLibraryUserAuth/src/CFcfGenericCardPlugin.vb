@@ -36,15 +36,15 @@ Public Class CFcfGenericCardPlugin
     End Sub
 
     Private Function getInstallBasePath() As String
-        Dim pathReg As RegistryKey
         Dim targetFilePath As String
-        pathReg = Registry.LocalMachine.OpenSubKey(PATH_REG_KEY, False)
-        If pathReg Is Nothing Then
-            Return ""
-        Else
-            targetFilePath = Convert.ToString(pathReg.GetValue(KEY_NAME))
-            Return targetFilePath
-        End If
+        Using pathReg As RegistryKey = Registry.LocalMachine.OpenSubKey(PATH_REG_KEY, False)
+            If pathReg Is Nothing Then
+                Return ""
+            Else
+                targetFilePath = Convert.ToString(pathReg.GetValue(KEY_NAME))
+                Return targetFilePath
+            End If
+        End Using
     End Function
 
 
@@ -117,6 +117,7 @@ Public Class CFcfGenericCardPlugin
 
         Catch e As Exception
             'ログ
+            Return False
         Finally
             asm = Nothing
         End Try
