@@ -124,6 +124,7 @@ Public Class CFelicaPrivateCardPlugin
             Return ""
         End If
         Dim Value As String = Convert.ToString(RegKey.GetValue(KEY_NAME))
+        RegKey.Close()
         Return Value
     End Function
 
@@ -227,7 +228,7 @@ Public Class CFelicaPrivateCardPlugin
         Dim sPluginPath As String = getAppPath()
         Dim CardEngine As Assembly
         Dim parameterHash As New Hashtable
-        Dim BrowsForm As Form
+        Dim BrowsForm As Form = Nothing
 
         Try
             CardEngine = Assembly.LoadFrom(sPluginPath)
@@ -261,7 +262,11 @@ Public Class CFelicaPrivateCardPlugin
             End If
 
         Catch ex As Exception
+            Return False
         Finally
+            If BrowsForm IsNot Nothing Then
+                BrowsForm.Dispose()
+            End If
             ' Only the local reference is cleared; an assembly loaded with LoadFrom stays loaded
             ' in the application domain.
             CardEngine = Nothing
