@@ -90,7 +90,7 @@ Public Class CHIDCardPlugin
     ''' <returns></returns>
     ''' <remarks></remarks>
     Private Function getInstallBasePath() As String
-        Dim RegKey As RegistryKey = Registry.LocalMachine.OpenSubKey(PATH_REG_KEY, False)
+        Using RegKey As RegistryKey = Registry.LocalMachine.OpenSubKey(PATH_REG_KEY, False)
         If RegKey Is Nothing Then
             Return ""
         End If
@@ -115,6 +115,7 @@ Public Class CHIDCardPlugin
         End If
 
         Return Value
+        End Using
 
     End Function
 
@@ -197,7 +198,7 @@ Public Class CHIDCardPlugin
         ' カードリーダー利用
         Dim parameterHash As New Hashtable
         Dim CardEngine As Assembly
-        Dim BrowsForm As Form
+        Dim BrowsForm As Form = Nothing
 
         Try
 
@@ -252,9 +253,11 @@ Public Class CHIDCardPlugin
             End If
 
         Catch ex As Exception
-
+            m_ReadResult = ReadResultEnum.CardDetectError.ToString
+            Return False
         Finally
             CardEngine = Nothing
+            If BrowsForm IsNot Nothing Then BrowsForm.Dispose()
         End Try
 
         Return True
@@ -307,7 +310,7 @@ Public Class CHIDCardPlugin
         ' 20160217 AU205H対応　start
         Dim Path As String = m_BasePath
         ' Returns "" when the registry key is missing, without appending a file name.
-        Dim RegKey As RegistryKey = Registry.LocalMachine.OpenSubKey(PATH_REG_KEY, False)
+        Using RegKey As RegistryKey = Registry.LocalMachine.OpenSubKey(PATH_REG_KEY, False)
         If RegKey Is Nothing Then
             Return ""
         End If
@@ -320,12 +323,13 @@ Public Class CHIDCardPlugin
         ' 20160217 AU205H対応　end
 
         Return Path
+        End Using
     End Function
     ' 20160217 AU205H対応　start
     Private Function GetFormName() As String
         ' Must choose the same plugin as getAppPath, since the type is looked up in the assembly
         ' loaded from that path.
-        Dim RegKey As RegistryKey = Registry.LocalMachine.OpenSubKey(PATH_REG_KEY, False)
+        Using RegKey As RegistryKey = Registry.LocalMachine.OpenSubKey(PATH_REG_KEY, False)
         If RegKey Is Nothing Then
             Return ""
         End If
@@ -335,6 +339,7 @@ Public Class CHIDCardPlugin
             Return AU205CARD_ASSEMBLY
         End If
         Return CARD_ASSEMBLY
+        End Using
 
     End Function
     ' 20160217 AU205H対応　end
