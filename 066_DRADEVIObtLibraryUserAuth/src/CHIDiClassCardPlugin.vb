@@ -112,7 +112,7 @@ Public Class CHIDiClassCardPlugin
     ''' <remarks></remarks>
     Private Function getInstallBasePath() As String
         '     MOD 20120625 TUNE START
-        Dim RegKey As RegistryKey = Registry.LocalMachine.OpenSubKey(PATH_REG_KEY, False)
+        Using RegKey As RegistryKey = Registry.LocalMachine.OpenSubKey(PATH_REG_KEY, False)
         If RegKey Is Nothing Then
             Return ""
         End If
@@ -133,6 +133,7 @@ Public Class CHIDiClassCardPlugin
         End If
 
         Return Value
+        End Using
     End Function
 
     ''' <summary>
@@ -214,7 +215,7 @@ Public Class CHIDiClassCardPlugin
         ' カードリーダー利用
         Dim parameterHash As New Hashtable
         Dim CardEngine As Assembly
-        Dim BrowsForm As Form
+        Dim BrowsForm As Form = Nothing
 
         Try
 
@@ -281,10 +282,12 @@ Public Class CHIDiClassCardPlugin
             End If
 
         Catch ex As Exception
-
+            m_ReadResult = ReadResultEnum.CardDetectError.ToString
+            Return False
         Finally
             ' Clears the local reference only; an assembly loaded with LoadFrom stays loaded.
             CardEngine = Nothing
+            If BrowsForm IsNot Nothing Then BrowsForm.Dispose()
         End Try
 
         Return True
@@ -352,7 +355,7 @@ Public Class CHIDiClassCardPlugin
         Dim Path As String = m_BasePath
 
         ' 20160216 AU205H対応 start
-        Dim RegKey As RegistryKey = Registry.LocalMachine.OpenSubKey(PATH_REG_KEY, False)
+        Using RegKey As RegistryKey = Registry.LocalMachine.OpenSubKey(PATH_REG_KEY, False)
         ' Returns "" when the registry key is missing, without appending a file name.
         If RegKey Is Nothing Then
             Return ""
@@ -364,6 +367,7 @@ Public Class CHIDiClassCardPlugin
             Path += EXEFILENAME
         End If
         ' 20160216 AU205H対応 end
+        End Using
 
         Return Path
     End Function
@@ -372,7 +376,7 @@ Public Class CHIDiClassCardPlugin
     Private Function GetFormName() As String
 
         ' AU205H情報登録プラグインかどうかを判断するパス
-        Dim RegKey As RegistryKey = Registry.LocalMachine.OpenSubKey(PATH_REG_KEY, False)
+        Using RegKey As RegistryKey = Registry.LocalMachine.OpenSubKey(PATH_REG_KEY, False)
         ' Must pick the same plugin as getAppPath, since the type is looked up in the assembly
         ' loaded from that path.
         If RegKey Is Nothing Then
@@ -384,6 +388,7 @@ Public Class CHIDiClassCardPlugin
             Return AU205CARD_ASSEMBLY
         End If
         Return CARD_ASSEMBLY
+        End Using
     End Function
     ' 20160218 AU205H対応 end
 
