@@ -79,6 +79,7 @@ Public Class CICCardPlugin
         ' Convert.ToString turns a missing value (Nothing) into an empty string instead of
         ' throwing.
         Dim sBasePath As String = Convert.ToString(reg.GetValue(KEY_NAME))
+        reg.Close()
 
         Return sBasePath
     End Function
@@ -155,7 +156,7 @@ Public Class CICCardPlugin
         sAppFile = Me.getAppPath
         Dim asm As System.Reflection.Assembly
         Dim parmsHash As New Hashtable
-        Dim dlg As Form
+        Dim dlg As Form = Nothing
 
         Try
             '            ' Load Assembly
@@ -192,8 +193,9 @@ Public Class CICCardPlugin
             End If
 
         Catch ex As Exception
-
+            Return False
         Finally
+            If dlg IsNot Nothing Then dlg.Dispose()
             asm = Nothing
         End Try
 
