@@ -47,7 +47,7 @@ Public Class CLegicPidCardPlugin
 
         Dim asm As System.Reflection.Assembly
         Dim parmsHash As New Hashtable
-        Dim dlg As Form
+        Dim dlg As Form = Nothing
         Dim iStatusCode As Int32
         Try
             ' Load Assembly
@@ -82,8 +82,11 @@ Public Class CLegicPidCardPlugin
             End If
 
         Catch ex As Exception
-
+            Return False
         Finally
+            If dlg IsNot Nothing Then
+                dlg.Dispose()
+            End If
             asm = Nothing
         End Try
 
