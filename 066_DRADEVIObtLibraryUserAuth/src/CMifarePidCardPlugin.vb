@@ -112,7 +112,7 @@ Public Class CMifarePidCardPlugin
             End If
 
         Catch ex As Exception
-
+            Return False
         Finally
             asm = Nothing
         End Try
@@ -228,6 +228,7 @@ Public Class CMifarePidCardPlugin
         End If
 
         Dim sBasePath5 As String = Convert.ToString(reg5.GetValue(KEY_NAME_205H))
+        reg5.Close()
         ' Any non-empty AU205HPath value selects the AU205HPlugin window. The path itself is not
         ' checked here.
         If Not String.IsNullOrEmpty(sBasePath5) Then
