@@ -139,7 +139,7 @@ Public Class CMultipleCardPlugin
 
         Dim asm As System.Reflection.Assembly
         Dim parmsHash As New Hashtable
-        Dim dlg As Form
+        Dim dlg As Form = Nothing
         Dim iStatusCode As Int32
         Try
             ' Load Assembly
@@ -173,9 +173,11 @@ Public Class CMultipleCardPlugin
             End If
 
         Catch ex As Exception
-
+            m_ReadResult = ReadResultEnum.None.ToString
+            Return False
         Finally
             asm = Nothing
+            If dlg IsNot Nothing Then dlg.Dispose()
         End Try
 
         Return True
@@ -191,6 +193,7 @@ Public Class CMultipleCardPlugin
         End If
 
         Dim sBasePath As String = Convert.ToString(reg.GetValue(KEY_NAME))
+        reg.Close()
 
         Return sBasePath
     End Function
