@@ -187,7 +187,7 @@ Public MustInherit Class CPidCardSuper
     Protected Function getInstallBasePath() As String
         Dim path As String
         ' Opened read-only under HKLM. A missing key gives "" rather than an exception.
-        Dim key As RegistryKey = Registry.LocalMachine.OpenSubKey(PluginPathRegKey, False)
+        Using key As RegistryKey = Registry.LocalMachine.OpenSubKey(PluginPathRegKey, False)
         If key Is Nothing Then
             Return ""
         End If
@@ -198,6 +198,7 @@ Public MustInherit Class CPidCardSuper
         If String.IsNullOrEmpty(path) Then
             path = Convert.ToString(key.GetValue(PluginKeyName))
         End If
+        End Using
         Return path
     End Function
 
@@ -210,7 +211,7 @@ Public MustInherit Class CPidCardSuper
         ' The base path and the file name are chosen by the same rule, so they always come from
         ' the same registry value.
         Dim path As String = Me.getInstallBasePath
-        Dim key As RegistryKey = Registry.LocalMachine.OpenSubKey(PluginPathRegKey, False)
+        Using key As RegistryKey = Registry.LocalMachine.OpenSubKey(PluginPathRegKey, False)
         If key Is Nothing Then
             Return ""
         End If
@@ -226,6 +227,7 @@ Public MustInherit Class CPidCardSuper
             '' AdminTool用キーの場合
             path += PluginExeFileName
         End If
+        End Using
 
         Return path
     End Function
