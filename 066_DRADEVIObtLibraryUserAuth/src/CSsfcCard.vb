@@ -68,6 +68,7 @@ Public Class CSsfcCard
         End If
         ' Convert.ToString turns a missing value into "", so this never returns Nothing.
         retv = Convert.ToString(OpenPg.GetValue(KEY_NAME))
+        OpenPg.Close()
         Return retv
     End Function
 
@@ -110,7 +111,7 @@ Public Class CSsfcCard
         Dim addInfo As String = Me.getAppPath
 
         Dim pluginAssembly As Assembly = Nothing
-        Dim cardreaderForm As Form
+        Dim cardreaderForm As Form = Nothing
         Dim result As DialogResult
         Dim parameterHash As Hashtable
         Dim objectType As Type
@@ -155,7 +156,9 @@ Public Class CSsfcCard
                     Return False
             End Select
         Catch ex As System.Exception
+            Return False
         Finally
+            If cardreaderForm IsNot Nothing Then cardreaderForm.Dispose()
             pluginAssembly = Nothing
         End Try
         Return True
