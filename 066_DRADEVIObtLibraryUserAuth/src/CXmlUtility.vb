@@ -177,7 +177,7 @@ Public Class CXmlUtility
             ' apart from a missing file.
             Return Nothing
         Finally
-            stEncrypted.Clear()
+            If Not stEncrypted Is Nothing Then stEncrypted.Clear()
             Try
                 If Not xtr Is Nothing Then xtr.Close()
             Catch ex As Exception
