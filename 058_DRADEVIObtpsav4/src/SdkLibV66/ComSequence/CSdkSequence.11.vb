@@ -436,6 +436,7 @@ FuncExit:
                 m_HashTableFileID(m_FileID) = hashAuthMessageList
 
                 If (CMessageUtility.IsAck(returnedMessage, m_MessageNamespace)) Then
+                    successUserCount = _UserInfoCollection.Count
                     Me.log("SetPackageData", True, GetMessageResource("UserSetting"))
                 Else
                     m_Fault = CMessageUtility.GetFault(returnedMessage, m_MessageNamespace)
