@@ -561,10 +561,10 @@ Partial Public MustInherit Class CSdkSequence
                         tmpMessage = m_Fault.detail.Result.ErrorDetails
                     End If
 
-                    ' A failed entry is logged and the loop moves on, so this method returns True
-                    ' unless an exception is thrown. Per-entry failures are visible only in the
-                    ' log and in m_Fault.
+                    ' A failed entry is logged and ends the run with False; entries updated
+                    ' before it stay updated.
                     log("RegistProgramKey", False, progKey.Name)
+                    Return False
                 End If
             Next
 
