@@ -2075,9 +2075,9 @@ Namespace SdkLibV66.ComSequence
                 'コールバック待機
                 Const TIMEOUT As Integer = 7200
                 Me.m_CountDownValue = Convert.ToInt32(50)
-                ' Same bounds as the address package wait. Here a countdown that reaches zero
-                ' makes the whole authentication package write return False, and the counter
-                ' clearing below is skipped.
+                ' Same bounds as the address package wait. Here a countdown that reaches zero, or
+                ' a wait that ends without the final report, makes the whole authentication
+                ' package write return False, and the counter clearing below is skipped.
                 For i As Integer = 1 To TIMEOUT
                     If Me.m_ReceivedRptCallback Then
                         Exit For
@@ -2090,6 +2090,9 @@ Namespace SdkLibV66.ComSequence
                     Threading.Thread.Sleep(3 * 1000)
 
                 Next i
+                If Not Me.m_ReceivedRptCallback Then
+                    Return False
+                End If
 
                 ' Counters are cleared only after the completion report, once the package has been
                 ' processed by the device.
