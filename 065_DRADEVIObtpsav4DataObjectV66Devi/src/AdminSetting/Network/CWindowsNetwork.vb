@@ -92,8 +92,8 @@ Public Class CWindowsNetwork
         ''' <summary>
         ''' This is stored as the text of a Boolean ("True"/"False"), not as On/Off. CBool accepts
         ''' those words in any case and also numeric text, and throws InvalidCastException for other
-        ''' text such as "On". The field has no serialized property, so it is not written to XML,
-        ''' and Copy and Equals do not carry it.
+        ''' text such as "On". The field has no serialized property, so it is not written to XML;
+        ''' Copy and Equals carry it.
         ''' </summary>
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsEnable() As Boolean
@@ -174,8 +174,7 @@ Public Class CWindowsNetwork
         Public Function Copy() As CWindowsNetwork
             Dim retObj As New CWindowsNetwork
 
-            ' Strings are assigned directly, and child objects go through their own Copy. IsEnable
-            ' is not among the copied values, so a copy starts with it False.
+            ' Strings are assigned directly, and child objects go through their own Copy.
             With retObj
                 .WorkGroup = Me.WorkGroup
                 .Host = Me.Host
@@ -185,6 +184,7 @@ Public Class CWindowsNetwork
                 .Wins = Me.Wins.Copy
                 .SmbServerSetting = Me.SmbServerSetting.Copy
                 .DirectHosting = Me.DirectHosting
+                .IsEnable = Me.IsEnable
             End With
 
             Return retObj
@@ -207,6 +207,7 @@ Public Class CWindowsNetwork
                 If Not Me.Wins.Equals(.Wins) Then Return False
                 If Not Me.SmbServerSetting.Equals(.SmbServerSetting) Then Return False
                 If Not Me.DirectHosting.Equals(.DirectHosting) Then Return False
+                If Not Me.IsEnable.Equals(.IsEnable) Then Return False
             End With
 
             Return True
