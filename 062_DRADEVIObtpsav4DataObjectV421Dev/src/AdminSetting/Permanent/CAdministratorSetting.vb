@@ -127,7 +127,7 @@ Namespace AdminSetting.Permanent
             If Me.ProtectCopyProgramList.Equals(objInfo.ProtectCopyProgramList) = False Then Return False
             If Me.IsMagnificationLock.Equals(objInfo.IsMagnificationLock) = False Then Return False
             If Me.IsOverlayLock.Equals(objInfo.IsOverlayLock) = False Then Return False
-            If Me.IsAddressLock.Equals(objInfo.IsAddressLock) = False Then Return False
+            If String.Equals(Me.AddressLock, objInfo.AddressLock) = False Then Return False
             If Me.IsDeleteJobLock.Equals(objInfo.IsDeleteJobLock) = False Then Return False
             If Me.IsPriorityJobChangeLock.Equals(objInfo.IsPriorityJobChangeLock) = False Then Return False
             ' DirectEditAddressLock, DirectEditAddressLock2 and FromAddressLock2 are compared as
