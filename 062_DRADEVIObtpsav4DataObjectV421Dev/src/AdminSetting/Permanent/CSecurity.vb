@@ -391,7 +391,7 @@ Namespace AdminSetting.Permanent
                 .SslCertificate() = Me.SslCertificate()
                 .DeleteTouchAndPrint() = Me.DeleteTouchAndPrint().Copy()
                 .DeleteAuthAndPrint() = Me.DeleteAuthAndPrint()
-                .DeleteBoxDocument() = Me.DeleteBoxDocument()
+                .DeleteBoxDocument() = Me.DeleteBoxDocument().Copy()
                 .BoxCreatePermission() = Me.BoxCreatePermission()
                 .SecurePrintLimited() = Me.SecurePrintLimited()
                 .CopyGuardEnable() = Me.CopyGuardEnable()
