@@ -728,6 +728,10 @@ Namespace UserAuth.Parameter
                     Return False
                 End If
 
+                If Not Me.ExtServerAllocation.Equals(.ExtServerAllocation) Then
+                    Return False
+                End If
+
                 If Not Me.AssignedAuthUser.Equals(.AssignedAuthUser) Then
                     Return False
                 End If
