@@ -467,8 +467,7 @@ Namespace V30toV65.UserAuth
                 ' The index comes from the source entry, not from this entry's slot in the server
                 ' list.
                 .Index = source.Index
-                ' CBool is used directly here, without the empty-string shortcut of ChengeBoolean.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = v4.DataConvertV65.UnityToUnity.V30toV65.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
