@@ -348,9 +348,7 @@ Namespace V32toV53.UserAuth
 			With dest
 				'Ver3.2とVer3.5は6項目で大部分が異なる。
 				.Index = source.Index  'V5.3ではインデックスを連番で設定
-				' CBool throws InvalidCastException on an empty or non-Boolean Entry, unlike
-				' ChengeBoolean, which maps "" to False.
-				.IsEntryInfo = CBool(source.Entry)  'V5.3ではサーバーの通信確認状態
+				.IsEntryInfo = ChengeBoolean(source.Entry)  'V5.3ではサーバーの通信確認状態
 				.ServerType = "ActiveDirectory" 'V5.3ではUNITY暗号化のサーバー種別はActiveDirectoryデフォルトサーバー
 				.ServerName = source.ActiveDirectoryDomain
 				.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
