@@ -342,7 +342,7 @@ Namespace V30toV50.UserAuth
                 ' Unlike the server-setting entry, the index and entry state come from the source
                 ' domain, so these entries follow its numbering.
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

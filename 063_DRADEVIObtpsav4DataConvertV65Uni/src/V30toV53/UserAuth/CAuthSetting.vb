@@ -388,9 +388,7 @@ Namespace V30toV53.UserAuth
 
             With dest
                 .Index = source.Index
-                ' Unlike ChengeBoolean, CBool here does not turn an empty string into False. If
-                ' Entry is text, empty or non-Boolean text throws InvalidCastException.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -309,7 +309,7 @@ Namespace V31toV65.UserAuth
             Dim Dest As New DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With Dest
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = DataConvertV65.UnityToUnity.V31toV65.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -365,7 +365,7 @@ Namespace V322toV53.UserAuth
         ' Index is taken from the source entry rather than renumbered, so extra domains keep their
         ' V3.2.2 slot numbers.
         .Index = source.Index
-        .IsEntryInfo = source.Entry
+        .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
         .ServerType = "ActiveDirectory"
         .ServerName = source.ActiveDirectoryDomain
         .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

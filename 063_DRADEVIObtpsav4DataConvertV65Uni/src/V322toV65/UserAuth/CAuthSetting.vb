@@ -422,13 +422,12 @@ Namespace V322toV65.UserAuth
         Public Shared Function ConvertList(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
             ' Index comes from the source item, not from the list position, so indexes in
-            ' AuthenticationServerInfoList follow the stored values. Entry goes through CBool
-            ' directly, without the empty-to-False handling of ChengeBoolean.
+            ' AuthenticationServerInfoList follow the stored values.
             Dim dest As New DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
             With dest
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = DRADEVIO.bt.psa.v4.DataConvertV65.UnityToUnity.V322toV65.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
 
                 .ServerName = source.ActiveDirectoryDomain

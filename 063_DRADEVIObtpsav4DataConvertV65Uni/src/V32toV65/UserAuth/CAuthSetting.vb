@@ -361,7 +361,7 @@ Namespace V32toV65.UserAuth
             With sServerInfo
 
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

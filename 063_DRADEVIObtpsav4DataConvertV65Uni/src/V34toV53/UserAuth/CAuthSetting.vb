@@ -389,9 +389,7 @@ Namespace V34toV53.UserAuth
             With dest
 
                 .Index = source.Index
-                ' Unlike ChengeBoolean, there is no fallback for an empty value here. CBool throws
-                ' if Entry cannot be converted.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = cmn.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

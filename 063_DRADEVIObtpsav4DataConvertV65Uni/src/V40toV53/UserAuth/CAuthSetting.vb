@@ -335,7 +335,7 @@ Public Class CAuthSetting
             ' Index and entry state come from the source domain unchanged, so these entries are
             ' not renumbered after the "1" given to the current server.
             .Index = source.Index
-            .IsEntryInfo = source.Entry
+            .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

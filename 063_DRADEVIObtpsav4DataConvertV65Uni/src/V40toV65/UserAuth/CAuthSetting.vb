@@ -357,7 +357,7 @@ Public Class CAuthSetting
         Dim dest As New DataObjectV65.Device.UserAuth.Parameter.CAuthenticationServerInfo
         With dest
             .Index = source.Index
-            .IsEntryInfo = CBool(source.Entry)
+            .IsEntryInfo = V40toV65.Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
