@@ -112,6 +112,7 @@ Namespace SdkLibV66.ComSequence
                             Return False
                         End If
                     Catch ex As Exception
+                        Me.log("GetAbbrPhoto", False, ex.Message)
                     Finally
                         If File.Exists(attachFilePath) Then
                             File.Delete(attachFilePath)
@@ -208,6 +209,7 @@ Namespace SdkLibV66.ComSequence
                         End If
 
                     Catch ex As Exception
+                        Me.log("GetProgramKeySmime", False, ex.Message)
                     Finally
                         If File.Exists(attachFilePath) Then
                             File.Delete(attachFilePath)
