@@ -263,17 +263,19 @@ Namespace SdkLibV66.ComSequence
                     bfilepath = True
 
                     myLogger.XmlLog("WriteUserAuthData_with_UserInfoCollection_In", request)
-                    response = m_Req.Request("AppReqSetUserAuthData", timelimit, attachlimit, request, attachfilepath, bfilepath)
-                    myLogger.XmlLog("WriteUserAuthData_with_UserInfoCollection_Out", response)
-                    m_Response = response
-                    myLogger.log(attachfilepath, "WriteUserAuthData_with_UserInfoCollection_AttachmentFile", "")
-
                     Try
-                        ' The file is removed before the response is checked, so it goes on both
-                        ' success and failure. A failed delete is ignored so that a leftover temp
-                        ' file cannot stop the batch.
-                        If IO.File.Exists(attachfilepath) Then IO.File.Delete(attachfilepath)
-                    Catch ex As Exception
+                        response = m_Req.Request("AppReqSetUserAuthData", timelimit, attachlimit, request, attachfilepath, bfilepath)
+                        myLogger.XmlLog("WriteUserAuthData_with_UserInfoCollection_Out", response)
+                        m_Response = response
+                        myLogger.log(attachfilepath, "WriteUserAuthData_with_UserInfoCollection_AttachmentFile", "")
+                    Finally
+                        Try
+                            ' The file is removed before the response is checked, so it goes on
+                            ' success, failure and exception. A failed delete is ignored so that a
+                            ' leftover temp file cannot stop the batch.
+                            If IO.File.Exists(attachfilepath) Then IO.File.Delete(attachfilepath)
+                        Catch ex As Exception
+                        End Try
                     End Try
 
                     If Utility.CMessageUtility.IsAck(response, m_MessageNamespace) Then
