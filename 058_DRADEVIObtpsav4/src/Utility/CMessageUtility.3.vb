@@ -142,6 +142,9 @@ Namespace Utility
 
             ' Set SingleSignOnService value 
             Dim node As XmlNode = xmlDoc.SelectSingleNode("//SingleSignOnService")
+            If node Is Nothing Then
+                Return False
+            End If
             Dim xSerialize As New Xml.Serialization.XmlSerializer(GetType(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Network.CSingleSignOnService))
             Dim oValue As Object = xSerialize.Deserialize(New IO.StringReader(node.OuterXml))
             ' Returns True only when deserialization produced an object. Otherwise the current
