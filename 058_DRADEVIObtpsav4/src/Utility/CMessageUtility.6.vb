@@ -67,18 +67,15 @@ Partial Public Class CMessageUtility
             For Each n2 In wts_list
                 nd = n2
                 wts = New DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
-                ' Each path starts at the document root with "//", so the list holds every
-                ' matching text node in the whole message, not just those under n2. Item(i) pairs
-                ' the i-th setting with the i-th node, which lines up only when every
-                ' WeeklyTimerSetting has every child. For example, with three settings where the
-                ' second has no Week text, the third setting's Item(2) of the Week list is
-                ' Nothing, .Value throws, and the function returns False.
-                wts.Enable = n2.SelectNodes("//WeeklyTimerSetting/Enable/text()").Item(i).Value
-                wts.Week = n2.SelectNodes("//WeeklyTimerSetting/Week/text()").Item(i).Value
-                wts.OnTime.Hour = n2.SelectNodes("//WeeklyTimerSetting/OnTime/Hour/text()").Item(i).Value
-                wts.OnTime.Minute = n2.SelectNodes("//WeeklyTimerSetting/OnTime/Minute/text()").Item(i).Value
-                wts.OffTime.Hour = n2.SelectNodes("//WeeklyTimerSetting/OffTime/Hour/text()").Item(i).Value
-                wts.OffTime.Minute = n2.SelectNodes("//WeeklyTimerSetting/OffTime/Minute/text()").Item(i).Value
+                ' Each path is relative to n2, so only the children of the current
+                ' WeeklyTimerSetting are read. If one of them has no text, .Value throws and the
+                ' function returns False.
+                wts.Enable = n2.SelectSingleNode("Enable/text()").Value
+                wts.Week = n2.SelectSingleNode("Week/text()").Value
+                wts.OnTime.Hour = n2.SelectSingleNode("OnTime/Hour/text()").Value
+                wts.OnTime.Minute = n2.SelectSingleNode("OnTime/Minute/text()").Value
+                wts.OffTime.Hour = n2.SelectSingleNode("OffTime/Hour/text()").Value
+                wts.OffTime.Minute = n2.SelectSingleNode("OffTime/Minute/text()").Value
                 WeeklyTimer.WeeklyTimerSettingList.Add(wts.Copy())
                 i += 1
             Next
@@ -115,39 +112,38 @@ Partial Public Class CMessageUtility
             For Each n3 In nl
                 nd = n3
                 wt = New DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.Parameter.CLearningTimer
-                ' The lookup is document-wide and indexed by i, as for the weekly settings. A
-                ' missing node here does not throw: it shifts later values forward, and only the
-                ' final entries fall back to defaults. For example, with two timers where the
-                ' first has no Week, the first takes the second's Week and the second gets "Sun".
-                n1 = xmlDoc.SelectNodes("//LearningTimer/Week/text()", nsmgr).Item(i)
+                ' The lookup is relative to the current LearningTimer. A missing node here does
+                ' not throw: that timer alone falls back to the default. For example, with two
+                ' timers where the first has no Week, the first gets "Sun".
+                n1 = n3.SelectSingleNode("Week/text()", nsmgr)
                 If n1 Is Nothing Then
                     wt.Week = "Sun"
                 Else
                     wt.Week = n1.Value
                 End If
 
-                n1 = xmlDoc.SelectNodes("//LearningTimer/OnTime/Hour/text()", nsmgr).Item(i)
+                n1 = n3.SelectSingleNode("OnTime/Hour/text()", nsmgr)
                 If n1 Is Nothing Then
                     wt.OnTime.Hour = "0"
                 Else
                     wt.OnTime.Hour = n1.Value
                 End If
 
-                n1 = xmlDoc.SelectNodes("//LearningTimer/OnTime/Minute/text()", nsmgr).Item(i)
+                n1 = n3.SelectSingleNode("OnTime/Minute/text()", nsmgr)
                 If n1 Is Nothing Then
                     wt.OnTime.Minute = "0"
                 Else
                     wt.OnTime.Minute = n1.Value
                 End If
 
-                n1 = xmlDoc.SelectNodes("//LearningTimer/OffTime/Hour/text()", nsmgr).Item(i)
+                n1 = n3.SelectSingleNode("OffTime/Hour/text()", nsmgr)
                 If n1 Is Nothing Then
                     wt.OffTime.Hour = "0"
                 Else
                     wt.OffTime.Hour = n1.Value
                 End If
 
-                n1 = xmlDoc.SelectNodes("//LearningTimer/OffTime/Minute/text()", nsmgr).Item(i)
+                n1 = n3.SelectSingleNode("OffTime/Minute/text()", nsmgr)
                 If n1 Is Nothing Then
                     wt.OffTime.Minute = "0"
                 Else
@@ -208,9 +204,9 @@ Partial Public Class CMessageUtility
                 wd.Year = yr
                 wd.Month = nm
                 '定時制御
-                wd.Enable = n.SelectNodes("//WorkingDay/Enable/text()").Item(i).Value
+                wd.Enable = n.SelectSingleNode("Enable/text()").Value
                 'カウンタリセット実行日
-                wd.Day = n.SelectNodes("//WorkingDay/Day/text()").Item(i).Value
+                wd.Day = n.SelectSingleNode("Day/text()").Value
                 ' The list is not cleared first, so days are appended to whatever
                 ' WorkingDaySettingList already holds. A failure mid-loop leaves the days added
                 ' before it.
@@ -256,21 +252,21 @@ Partial Public Class CMessageUtility
             For Each n In ftsl
                 fts = New DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminInfo.PartStatus.CFeedTrayStatus
                 'トレイ名称
-                fts.Name = isNullStr(n.SelectNodes("//FeedTrayStatus/Name/text()", nsmgr).Item(i))
+                fts.Name = isNullStr(n.SelectSingleNode("Name/text()", nsmgr))
                 'トレイ状態
-                fts.PaperStatus = isNullStr(n.SelectNodes("//FeedTrayStatus/PaperStatus/text()", nsmgr).Item(i))
+                fts.PaperStatus = isNullStr(n.SelectSingleNode("PaperStatus/text()", nsmgr))
                 '適用用紙タイプID
-                fts.PaperType = isNullStr(n.SelectNodes("//FeedTrayStatus/PaperType/text()", nsmgr).Item(i))
+                fts.PaperType = isNullStr(n.SelectSingleNode("PaperType/text()", nsmgr))
                 '残量
-                fts.Remain = isNullStr(n.SelectNodes("//FeedTrayStatus/Remain/text()", nsmgr).Item(i))
+                fts.Remain = isNullStr(n.SelectSingleNode("Remain/text()", nsmgr))
                 '補修設定
-                fts.TemporaryRescue = isNullStr(n.SelectNodes("//FeedTrayStatus/TemporaryRescue/text()", nsmgr).Item(i))
+                fts.TemporaryRescue = isNullStr(n.SelectSingleNode("TemporaryRescue/text()", nsmgr))
                 '種類
-                fts.Type = isNullStr(n.SelectNodes("//FeedTrayStatus/Type/text()", nsmgr).Item(i))
+                fts.Type = isNullStr(n.SelectSingleNode("Type/text()", nsmgr))
                 '用紙サイズ
-                fts.PaperSize.SizeCode = isNullStr(n.SelectNodes("//FeedTrayStatus/PaperSize/SizeCode/text()", nsmgr).Item(i))
+                fts.PaperSize.SizeCode = isNullStr(n.SelectSingleNode("PaperSize/SizeCode/text()", nsmgr))
                 '原稿給紙方向
-                fts.PaperSize.FeedDirection = isNullStr(n.SelectNodes("//FeedTrayStatus/PaperSize/FeedDirection/text()", nsmgr).Item(i))
+                fts.PaperSize.FeedDirection = isNullStr(n.SelectSingleNode("PaperSize/FeedDirection/text()", nsmgr))
                 FeedTrayStatusList.Add(fts.Copy())
                 i += 1
             Next
@@ -360,13 +356,13 @@ Partial Public Class CMessageUtility
             TonerStatusList = New DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminInfo.PartStatus.CTonerStatusList
             For Each n In tst
                 ts = New DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminInfo.PartStatus.CTonerStatus
-                ' All five fields are looked up document-wide and indexed by i. Each TonerStatus
-                ' needs every child for the values to stay on the right entry.
-                ts.Color = isNullStr(n.SelectNodes("//TonerStatus/Color/text()", nsmgr).Item(i))
-                ts.Exist = isNullStr(n.SelectNodes("//TonerStatus/Exist/text()", nsmgr).Item(i))
-                ts.LevelPer = isNullStr(n.SelectNodes("//TonerStatus/LevelPer/text()", nsmgr).Item(i))
-                ts.Status = isNullStr(n.SelectNodes("//TonerStatus/Status/text()", nsmgr).Item(i))
-                ts.TemporaryRescue = isNullStr(n.SelectNodes("//TonerStatus/TemporaryRescue/text()", nsmgr).Item(i))
+                ' All five fields are looked up under the current TonerStatus, so a missing
+                ' child affects only that entry.
+                ts.Color = isNullStr(n.SelectSingleNode("Color/text()", nsmgr))
+                ts.Exist = isNullStr(n.SelectSingleNode("Exist/text()", nsmgr))
+                ts.LevelPer = isNullStr(n.SelectSingleNode("LevelPer/text()", nsmgr))
+                ts.Status = isNullStr(n.SelectSingleNode("Status/text()", nsmgr))
+                ts.TemporaryRescue = isNullStr(n.SelectSingleNode("TemporaryRescue/text()", nsmgr))
                 TonerStatusList.Add(ts.Copy())
                 i += 1
             Next
