@@ -74,8 +74,8 @@ Namespace Utility
 
                         For Each tsiNode As XmlNode In listTsi
                             Dim TsiSetting As New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CTsiSetting
-                            TsiSetting.Destination = tsiNode.SelectSingleNode("Destination", ns).InnerText
-                            TsiSetting.Index = tsiNode.SelectSingleNode("Index", ns).InnerText
+                            TsiSetting.Destination = isNullStr(tsiNode.SelectSingleNode("Destination/text()", ns))
+                            TsiSetting.Index = isNullStr(tsiNode.SelectSingleNode("Index/text()", ns))
 
                             ' TsiInfo is optional; when the element is absent the field is left
                             ' unset.
@@ -106,8 +106,8 @@ Namespace Utility
 
                     For Each tsiNode As XmlNode In listTsiNode
                         Dim TsiSetting As New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CTsiSetting
-                        TsiSetting.Destination = tsiNode.SelectSingleNode("Destination", ns).InnerText
-                        TsiSetting.Index = tsiNode.SelectSingleNode("Index", ns).InnerText
+                        TsiSetting.Destination = isNullStr(tsiNode.SelectSingleNode("Destination/text()", ns))
+                        TsiSetting.Index = isNullStr(tsiNode.SelectSingleNode("Index/text()", ns))
 
                         macNode = tsiNode.SelectSingleNode("TsiInfo/text()", ns)
                         If macNode IsNot Nothing Then
@@ -422,10 +422,8 @@ Namespace Utility
                 ' list, and a Nothing list makes the Catch return False.
                 HeaderFooterInf.HeaderFooterStampList.Clear()
                 For Each node As XmlNode In listNodes
-                    ' //HeaderFooterStamp searches the whole document, so Item(i) is the i-th
-                    ' match in document order. It lines up with node only while every
-                    ' HeaderFooterStamp sits under HeaderFooter/HeaderFooterStampList.
-                    macNode = node.SelectNodes("//HeaderFooterStamp").Item(i)
+                    ' The HeaderFooterStamp element being iterated is deserialized directly.
+                    macNode = node
                     Dim stampSetting As New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp
                     Dim serial As New Serialization.XmlSerializer(GetType(DataObjectV66.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp))
                     Dim resultObj As Object = serial.Deserialize(New IO.StringReader(macNode.OuterXml))
