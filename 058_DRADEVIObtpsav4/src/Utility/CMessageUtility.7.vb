@@ -112,7 +112,7 @@ Namespace Utility
 
 
             ' In this block and the blocks after it the counter restarts at 0, a new list is
-            ' built, and items are indexed by position across the whole document.
+            ' built, and each entry supplies its own Type and Count, as for the total counters.
             Try
                 RecordCounter = 0
                 xmlNodeList = xmlResultDocument.SelectNodes("//UserCounterInfo/CopyCounterList/CopyCounter")
@@ -125,8 +125,8 @@ Namespace Utility
                     cp = New DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminInfo.Counter.Parameter.CCopyCounterInfo()
 
 
-                    cp.Type() = ChildNode.SelectNodes("//CopyCounter/Type/text()", nodeMgr).Item(RecordCounter).Value()
-                    cp.Count() = ChildNode.SelectNodes("//CopyCounter/Count/text()", nodeMgr).Item(RecordCounter).Value()
+                    cp.Type() = isNullStr(ChildNode.SelectSingleNode("Type/text()", nodeMgr))
+                    cp.Count() = isNullStr(ChildNode.SelectSingleNode("Count/text()", nodeMgr))
 
                     CounterInfo.CopyCounterInfoList.Add(cp)
                     RecordCounter += 1
@@ -150,8 +150,8 @@ Namespace Utility
                     pt = New DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminInfo.Counter.Parameter.CPrintCounterInfo()
 
 
-                    pt.Type() = ChildNode.SelectNodes("//PrintCounter/Type/text()", nodeMgr).Item(RecordCounter).Value()
-                    pt.Count() = ChildNode.SelectNodes("//PrintCounter/Count/text()", nodeMgr).Item(RecordCounter).Value()
+                    pt.Type() = isNullStr(ChildNode.SelectSingleNode("Type/text()", nodeMgr))
+                    pt.Count() = isNullStr(ChildNode.SelectSingleNode("Count/text()", nodeMgr))
 
                     CounterInfo.PrintCounterInfoList.Add(pt)
                     RecordCounter += 1
@@ -175,8 +175,8 @@ Namespace Utility
                     st = New DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminInfo.Counter.Parameter.CScanFaxCounterInfo()
 
 
-                    st.Type() = ChildNode.SelectNodes("//ScanFaxCounter/Type/text()", nodeMgr).Item(RecordCounter).Value()
-                    st.Count() = ChildNode.SelectNodes("//ScanFaxCounter/Count/text()", nodeMgr).Item(RecordCounter).Value()
+                    st.Type() = isNullStr(ChildNode.SelectSingleNode("Type/text()", nodeMgr))
+                    st.Count() = isNullStr(ChildNode.SelectSingleNode("Count/text()", nodeMgr))
 
                     CounterInfo.ScanFaxCounterInfoList.Add(st)
                     RecordCounter += 1
@@ -203,8 +203,8 @@ Namespace Utility
                     Full = New DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminInfo.Counter.Parameter.CPaperSheetCounterInfo()
 
 
-                    Full.Type() = ChildNode.SelectNodes("//FullColorCounter/Type/text()", nodeMgr).Item(RecordCounter).Value()
-                    Full.Count() = ChildNode.SelectNodes("//FullColorCounter/Count/text()", nodeMgr).Item(RecordCounter).Value()
+                    Full.Type() = isNullStr(ChildNode.SelectSingleNode("Type/text()", nodeMgr))
+                    Full.Count() = isNullStr(ChildNode.SelectSingleNode("Count/text()", nodeMgr))
 
                     CounterInfo.PaperSheetInfo.FullColorCounterInfoList.Add(Full)
                     RecordCounter += 1
@@ -227,8 +227,8 @@ Namespace Utility
 
                     Black = New DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminInfo.Counter.Parameter.CPaperSheetCounterInfo()
 
-                    Black.Type() = ChildNode.SelectNodes("//BlackCounter/Type/text()", nodeMgr).Item(RecordCounter).Value()
-                    Black.Count() = ChildNode.SelectNodes("//BlackCounter/Count/text()", nodeMgr).Item(RecordCounter).Value()
+                    Black.Type() = isNullStr(ChildNode.SelectSingleNode("Type/text()", nodeMgr))
+                    Black.Count() = isNullStr(ChildNode.SelectSingleNode("Count/text()", nodeMgr))
 
                     CounterInfo.PaperSheetInfo.BlackCounterInfoList.Add(Black)
                     RecordCounter += 1
@@ -249,8 +249,8 @@ Namespace Utility
                 For Each ChildNode In xmlNodeList
 
                     [Double] = New DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminInfo.Counter.Parameter.CPaperSheetCounterInfo()
-                    [Double].Type() = ChildNode.SelectNodes("//DoubleColorCounter/Type/text()", nodeMgr).Item(RecordCounter).Value()
-                    [Double].Count() = ChildNode.SelectNodes("//DoubleColorCounter/Count/text()", nodeMgr).Item(RecordCounter).Value()
+                    [Double].Type() = isNullStr(ChildNode.SelectSingleNode("Type/text()", nodeMgr))
+                    [Double].Count() = isNullStr(ChildNode.SelectSingleNode("Count/text()", nodeMgr))
 
                     CounterInfo.PaperSheetInfo.DoubleColorCounterInfoList.Add([Double])
                     RecordCounter += 1
