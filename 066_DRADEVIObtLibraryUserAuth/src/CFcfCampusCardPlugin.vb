@@ -92,7 +92,7 @@ Public Class CFcfCampusCardPlugin
         Dim appPath As String = getAppPath()
         Dim asm As System.Reflection.Assembly = Nothing
         Dim parameters As Collections.Hashtable = Nothing
-        Dim instance As Form
+        Dim instance As Form = Nothing
         Dim dResult As DialogResult
 
         Try
@@ -122,6 +122,7 @@ Public Class CFcfCampusCardPlugin
             Return False
         Finally
             asm = Nothing
+            If instance IsNot Nothing Then instance.Dispose()
         End Try
 
         Return True

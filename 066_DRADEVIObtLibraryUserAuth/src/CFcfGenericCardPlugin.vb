@@ -90,7 +90,7 @@ Public Class CFcfGenericCardPlugin
         Dim appPath As String = getAppPath()
         Dim asm As System.Reflection.Assembly = Nothing
         Dim parameters As Collections.Hashtable = Nothing
-        Dim instance As Form
+        Dim instance As Form = Nothing
         Dim dResult As DialogResult
 
         Try
@@ -120,6 +120,7 @@ Public Class CFcfGenericCardPlugin
             Return False
         Finally
             asm = Nothing
+            If instance IsNot Nothing Then instance.Dispose()
         End Try
 
         Return True

@@ -74,7 +74,7 @@ Public Class CMifarePidCardPlugin
 
         Dim asm As System.Reflection.Assembly
         Dim parmsHash As New Hashtable
-        Dim dlg As Form
+        Dim dlg As Form = Nothing
         Dim iStatusCode As Int32
 
         Try
@@ -115,6 +115,7 @@ Public Class CMifarePidCardPlugin
             Return False
         Finally
             asm = Nothing
+            If dlg IsNot Nothing Then dlg.Dispose()
         End Try
         Return True
     End Function
