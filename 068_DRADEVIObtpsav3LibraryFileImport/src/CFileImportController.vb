@@ -52,6 +52,7 @@ Public Class CFileImportController
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
             '-------------------------------------------------
+            myFileImportData = New CFileImportData()
             With myFileImportData
                 '-------------------------------------------------
                 '入力されたパラメータをで初期化
@@ -111,6 +112,9 @@ Public Class CFileImportController
                 ' The result is taken from the shared data only after the loop. The CANCEL written
                 ' to myResult during the dialog is overwritten here by the same status.
                 myResult = .Result.Copy()
+                For Each frmShown As Form In .Forms
+                    frmShown.Dispose()
+                Next
                 If .Result.Status = EStatus.OK Then
                     myResult.FileClass = .SettingData.FileData.FileClass
                     ' The start-row or selected-row choice is reported only for LIST_SELECT
@@ -217,8 +221,10 @@ Public Class CFileImportController
                     '-------------------------------------------------
                     'Close form control
                     '-------------------------------------------------
+                    CType(.Forms(.Forms.Count - 1), Form).Dispose()
                     .Forms(.Forms.Count - 1) = Nothing
                     .Forms.RemoveAt(.Forms.Count - 1)
+                    CType(.Forms(.Forms.Count - 1), Form).Dispose()
                     .Forms(.Forms.Count - 1) = Nothing
                     .Forms.RemoveAt(.Forms.Count - 1)
 

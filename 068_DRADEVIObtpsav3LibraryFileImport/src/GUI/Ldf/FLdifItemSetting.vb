@@ -464,6 +464,7 @@ Friend Class FLdifItemSetting
             myFileImportData.SettingData.LdfSetting.CodePageManualName = ""
 
         End If
+        mySetting.Dispose()
 
         lblCodePageManual_No.Text() = myFileImportData.SettingData.LdfSetting.CodePageManualName
 
@@ -646,7 +647,7 @@ Friend Class FLdifItemSetting
                     grpItemSetting.Height -= Panel313.Height
                     grpItemSetting.Height -= Panel314.Height
                     Panel3.Height -= Panel313.Height
-                    Panel3.Height -= Panel313.Height
+                    Panel3.Height -= Panel314.Height
 
                     ' Name and password slots. The Next handler drops the password slot when
                     ' password import is off.

@@ -395,13 +395,13 @@ Friend Class FStructuredTextItemSetting
                 End If
 
                 If myFileImportData.Request.ImportItem = Fixed.EImportItem.USER Then
-                    For intRow = 0 To myFileImportData.SettingData.FileData.CsvData.GetLowerBound(1)
+                    For intRow = 0 To myFileImportData.SettingData.FileData.CsvData.GetUpperBound(1)
                         If Not myFileImportData.SettingData.FileData.CsvData(0, intRow) = "" Then
                             Exit For
                         End If
                     Next
 
-                    If intRow > myFileImportData.SettingData.FileData.CsvData.GetLowerBound(1) Then
+                    If intRow > myFileImportData.SettingData.FileData.CsvData.GetUpperBound(1) Then
                         'ファイルより取込みデータ読込みエラー
                         Cursor.Current = System.Windows.Forms.Cursors.Default
                         txtDelimiter.Focus()
