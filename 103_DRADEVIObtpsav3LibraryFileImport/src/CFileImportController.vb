@@ -32,6 +32,7 @@ Public Class CFileImportController
     Public Function Execute(ByVal objRequest As Data.CRequest) As Data.CResult
         Try
             Cursor.Current = Cursors.WaitCursor
+            myFileImportData = New Data.CFileImportData
             With myFileImportData
                 '==============================================================================
                 ' 処理呼び出し要求情報の初期化
@@ -86,6 +87,9 @@ Public Class CFileImportController
                 ' 処理結果情報の設定
                 '==============================================================================
                 myResult = .Result.Copy
+                For Each frmShown As Form In .Forms
+                    frmShown.Dispose()
+                Next
                 ' LimitListSelect is filled in only for list-select imports. START_ROW is used
                 ' when importing from a start row, SELECT_ROW otherwise.
                 If .Result.Status = Constant.Fixed.EStatus.OK Then
@@ -158,8 +162,10 @@ Public Class CFileImportController
                 ' Delimiter page is added. With exactly two forms the stack ends up empty and
                 ' the first page is rebuilt from scratch.
                 Case DialogResult.No
+                    CType(.Forms(.Forms.Count - 1), Form).Dispose()
                     .Forms(.Forms.Count - 1) = Nothing
                     .Forms.RemoveAt(.Forms.Count - 1)
+                    CType(.Forms(.Forms.Count - 1), Form).Dispose()
                     .Forms(.Forms.Count - 1) = Nothing
                     .Forms.RemoveAt(.Forms.Count - 1)
                     nextFormControl()

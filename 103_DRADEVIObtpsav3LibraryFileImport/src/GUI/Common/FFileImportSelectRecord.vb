@@ -677,7 +677,7 @@ Friend Class FFileImportSelectRecord
                                         End Select
                                     End With
                                 Next
-                                If blnSet = False Then
+                                If blnSet = False AndAlso blnKey = False Then
                                     objAbbr.SearchKey = CommonUtl.GetSearchKey(Me.Handle, "", .Request.CommonSetting.IsJapan)
                                 End If
                                 ' Rows built from CSV or XLS are new objects and are flagged

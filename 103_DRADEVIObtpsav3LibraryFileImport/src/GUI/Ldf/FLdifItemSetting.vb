@@ -218,7 +218,7 @@ Friend Class FLdifItemSetting
 
                     'panel3の高さを変更
                     Panel3.Height -= Panel313.Height
-                    Panel3.Height -= Panel313.Height
+                    Panel3.Height -= Panel314.Height
                     '項目数を設定
                     myItemSettingCount = 2
 
@@ -1069,6 +1069,7 @@ Friend Class FLdifItemSetting
             myFileImportData.SettingData.LdfSetting.CodePageManualCode = 0
             myFileImportData.SettingData.LdfSetting.CodePageManualName = ""
         End If
+        oFCodePageManualSetting.Dispose()
         lblCodePageManual_No.Text = myFileImportData.SettingData.LdfSetting.CodePageManualName
     End Sub
 

@@ -504,13 +504,13 @@ Friend Class FStructuredTextItemSetting
         If myFileImportData.Request.ImportItem = EImportItem.USER Then
             ''1行目に宛先名があるか確認
             With myFileImportData.SettingData.FileData
-                For intI = 0 To .CsvData.GetLowerBound(1)
+                For intI = 0 To .CsvData.GetUpperBound(1)
                     If .CsvData(0, intI) <> "" Then
                         Exit For
                     End If
                 Next
-                ' Warns and stops when the joined name of the first record is empty.
-                If intI > .CsvData.GetLowerBound(1) Then
+                ' Warns and stops when no record has a joined name.
+                If intI > .CsvData.GetUpperBound(1) Then
                     '起動中カーソルを解除
                     Windows.Forms.Cursor.Current = Cursors.Default
                     txtDelimiter.Focus()
