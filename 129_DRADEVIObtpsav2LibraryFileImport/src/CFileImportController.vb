@@ -42,6 +42,7 @@ Public Class CFileImportController
     Public Function Execute(ByVal objRequest As CRequest) As CResult
         Try
             System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
+            myFileImportData = New CFileImportData
             With myFileImportData
                 ' Two separate copies are kept: myRequest fills the file data and is what the
                 ' Request property returns, while .Request is what the checks in this class read.
@@ -82,6 +83,9 @@ Public Class CFileImportController
                     Loop While .Result.Status = EStatus.NONE
 
                     myResult = .Result.Copy
+                    For Each myShownForm As Form In .Forms
+                        myShownForm.Dispose()
+                    Next
                     If .Result.Status = EStatus.OK Then
                         myResult.FileClass = (.SettingData.FileData.FileClass)
                         If .Request.ImportLimitSetting.Limit = ELimit.LIST_SELECT Then
@@ -161,8 +165,10 @@ Public Class CFileImportController
                     ' the stack is empty. This needs at least two forms on the stack. A No from
                     ' the first page would make the second RemoveAt fail and end Execute in its
                     ' Catch.
+                    CType(.Forms(.Forms.Count - 1), Form).Dispose()
                     .Forms(.Forms.Count - 1) = Nothing
                     .Forms.RemoveAt(.Forms.Count - 1)
+                    CType(.Forms(.Forms.Count - 1), Form).Dispose()
                     .Forms(.Forms.Count - 1) = Nothing
                     .Forms.RemoveAt(.Forms.Count - 1)
                     nextFormControl()

@@ -177,7 +177,7 @@ Friend Class FLdifItemSetting
                     grpItemSetting.Height -= Panel313.Height
                     grpItemSetting.Height -= Panel314.Height
                     Panel3.Height -= Panel313.Height
-                    Panel3.Height -= Panel313.Height
+                    Panel3.Height -= Panel314.Height
 
                     myItemSettingCount = 2
 
@@ -792,6 +792,7 @@ Friend Class FLdifItemSetting
             myFileImportData.SettingData.LdfSetting.CodePageManualCode = 0
             myFileImportData.SettingData.LdfSetting.CodePageManualName = ""
         End If
+        fFCodePageManualSetting.Dispose()
         lblCodePageManual_No.Text = myFileImportData.SettingData.LdfSetting.CodePageManualName
     End Sub
 #End Region 'btnCodePageSetting_AcsD_Click

@@ -515,7 +515,7 @@ Friend Class FStructuredTextItemSetting
                     '0行目に値がないときの処理
                     If myFileImportData.Request.ImportItem = EImportItem.USER Then
                         Dim intCount As Integer
-                        For intCount = 0 To myFileImportData.SettingData.FileData.CsvData.GetLowerBound(1)
+                        For intCount = 0 To myFileImportData.SettingData.FileData.CsvData.GetUpperBound(1)
                             If myFileImportData.SettingData.FileData.CsvData(0, intCount) <> "" Then
                                 Exit For
 
@@ -523,7 +523,7 @@ Friend Class FStructuredTextItemSetting
 
                         Next
 
-                        If intCount > myFileImportData.SettingData.FileData.CsvData.GetLowerBound(1) Then
+                        If intCount > myFileImportData.SettingData.FileData.CsvData.GetUpperBound(1) Then
                             Cursor.Current = Cursors.Default
                             txtDelimiter.Focus()
                             MessageUtl.Warning(Me, myGetResource(25))
