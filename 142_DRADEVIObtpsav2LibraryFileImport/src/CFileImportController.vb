@@ -59,6 +59,7 @@ Public Class CFileImportController
             '----------------------------------------------------------------------
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
+            myFileImportData = New Data.CFileImportData
             With myFileImportData
                 ' Two copies are kept: myRequest fills the file data below, and .Request is
                 ' the one read by chkFile and the page flow.
@@ -128,6 +129,9 @@ Public Class CFileImportController
                 ' Resultの設定
                 '----------------------------------------------------------------------
                 myResult = .Result.Copy()
+                For Each frmShown As Form In .Forms
+                    frmShown.Dispose()
+                Next
                 ' LimitListSelect is set only for LIST_SELECT requests: START_ROW when the
                 ' start-row option was chosen, otherwise SELECT_ROW. Any status other than OK
                 ' clears DataObject, so no partly built data reaches the caller.
@@ -208,8 +212,10 @@ Public Class CFileImportController
                     ' [FileSelecter], and a new Delimiter page is pushed. The stack must hold
                     ' at least two forms here. If it is emptied, nextFormControl starts again
                     ' with the first page.
+                    CType(.Forms.Item(.Forms.Count - 1), Form).Dispose()
                     .Forms.Item(.Forms.Count - 1) = Nothing
                     .Forms.RemoveAt(.Forms.Count - 1)
+                    CType(.Forms.Item(.Forms.Count - 1), Form).Dispose()
                     .Forms.Item(.Forms.Count - 1) = Nothing
                     .Forms.RemoveAt(.Forms.Count - 1)
                     Call nextFormControl()

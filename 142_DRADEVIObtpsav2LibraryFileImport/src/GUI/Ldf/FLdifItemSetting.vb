@@ -215,7 +215,7 @@ Namespace GUI.Ldf
                         Me.grpItemSetting.Height -= (Me.Panel313.Height)
                         Me.grpItemSetting.Height -= (Me.Panel314.Height)
                         Me.Panel3.Height -= (Me.Panel313.Height)
-                        Me.Panel3.Height -= (Me.Panel313.Height)
+                        Me.Panel3.Height -= (Me.Panel314.Height)
 
                         myItemSettingCount = 2
 
@@ -1022,6 +1022,7 @@ Namespace GUI.Ldf
                 myFileImportData.SettingData.LdfSetting.CodePageManualCode = 0
                 myFileImportData.SettingData.LdfSetting.CodePageManualName = ""
             End If
+            objCodePageManualSetting.Dispose()
 
             Me.lblCodePageManual_No.Text = myFileImportData.SettingData.LdfSetting.CodePageManualName
         End Sub
