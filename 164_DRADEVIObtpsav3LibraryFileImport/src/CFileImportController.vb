@@ -64,6 +64,7 @@ Public Class CFileImportController
             'カーソル変更
             Cursor.Current = Cursors.WaitCursor
 
+            myFileImportData = New CFileImportData
             With myFileImportData
                 'ライブラリリクエスト
                 myRequest = objRequest.Copy
@@ -114,6 +115,9 @@ Public Class CFileImportController
 
                     'ファイルチェックリザルトセット
                     myResult = .Result.Copy
+                    For Each frmShown As Form In .Forms
+                        frmShown.Dispose()
+                    Next
 
                     'リザルト
                     If .Result.Status = EStatus.OK Then
@@ -220,8 +224,10 @@ Public Class CFileImportController
                 ' the first page is rebuilt as at start, including FormMaxPage. Back needs at
                 ' least two pages in the list.
                 Case DialogResult.No 'Backだった場合
+                    CType(.Forms(.Forms.Count - 1), Form).Dispose()
                     .Forms(.Forms.Count - 1) = Nothing
                     .Forms.RemoveAt(.Forms.Count - 1)
+                    CType(.Forms(.Forms.Count - 1), Form).Dispose()
                     .Forms(.Forms.Count - 1) = Nothing
                     .Forms.RemoveAt(.Forms.Count - 1)
                     nextFormControl()

@@ -179,7 +179,7 @@ Friend Class FLdifItemSetting
                     grpItemSetting.Height = grpItemSetting.Height - Panel313.Height
                     grpItemSetting.Height = grpItemSetting.Height - Panel314.Height
                     Panel3.Height = Panel3.Height - Panel313.Height
-                    Panel3.Height = Panel3.Height - Panel313.Height
+                    Panel3.Height = Panel3.Height - Panel314.Height
                     myItemSettingCount = 2
 
                 Case EImportItem.USER
@@ -834,6 +834,7 @@ Friend Class FLdifItemSetting
             Me.myFileImportData.SettingData.LdfSetting.CodePageManualCode = 0
             Me.myFileImportData.SettingData.LdfSetting.CodePageManualName = ""
         End If
+        Dlg.Dispose()
         Me.lblCodePageManual_No.Text = Me.myFileImportData.SettingData.LdfSetting.CodePageManualName
 
     End Sub

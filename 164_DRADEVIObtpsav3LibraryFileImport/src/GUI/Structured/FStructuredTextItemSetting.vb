@@ -521,10 +521,7 @@ Friend Class FStructuredTextItemSetting
                 If myFileImportData.Request.ImportItem = Fixed.EImportItem.USER Then
                     ''／／ユーザー一覧で形式が間違っていたら追記
                     Dim uTime As Integer
-                    ' The lower bound of the row dimension is 0, so only the first row's merged
-                    ' name cell is tested. If it is empty, the loop ends with uTime = 1 and the
-                    ' too-few-items warning is shown.
-                    For uTime = 0 To myFileImportData.SettingData.FileData.CsvData.GetLowerBound(1)
+                    For uTime = 0 To myFileImportData.SettingData.FileData.CsvData.GetUpperBound(1)
                         '一行目が空でなければ抜ける
                         If myFileImportData.SettingData.FileData.CsvData(0, uTime) <> "" Then
                             Exit For
@@ -533,7 +530,7 @@ Friend Class FStructuredTextItemSetting
                     Next
 
                     '最後まで循環してしまっていたら
-                    If uTime > myFileImportData.SettingData.FileData.CsvData.GetLowerBound(1) Then
+                    If uTime > myFileImportData.SettingData.FileData.CsvData.GetUpperBound(1) Then
 
                         Cursor.Current = Cursors.Default
                         txtDelimiter.Focus()
