@@ -53,6 +53,7 @@ Public Class CFileImportController
             ' ######################################
             Cursor.Current = Cursors.WaitCursor
 
+            myFileImportData = New CFileImportData
             With myFileImportData
                 ' リクエスト
                 myRequest = objRequest.Copy()
@@ -107,6 +108,9 @@ Public Class CFileImportController
 
                 ' 実行結果
                 myResult = .Result.Copy()
+                For Each objShownForm As Form In .Forms
+                    objShownForm.Dispose()
+                Next
                 ' Only an OK status returns device data. Cancel and any other status clear
                 ' DeviceData.
                 If .Result.Status = EStatus.OK Then
@@ -203,8 +207,10 @@ Public Class CFileImportController
                             ' 選択行まで(スキップボタン)
                             '   末尾の[FFileImportSelectRecord.vb]を削除
                             '   末尾の[選択行の設定.vb]を削除
+                            CType(.Forms(.Forms.Count - 1), Form).Dispose()
                             .Forms(.Forms.Count - 1) = Nothing
                             .Forms.RemoveAt(.Forms.Count - 1)
+                            CType(.Forms(.Forms.Count - 1), Form).Dispose()
                             .Forms(.Forms.Count - 1) = Nothing
                             .Forms.RemoveAt(.Forms.Count - 1)
 
@@ -235,8 +241,10 @@ Public Class CFileImportController
                         ' 選択行まで(スキップボタン)
                         '   末尾の[FFileImportSelectRecord.vb]を削除
                         '   末尾の[選択行の設定.vb]を削除
+                        CType(.Forms(.Forms.Count - 1), Form).Dispose()
                         .Forms(.Forms.Count - 1) = Nothing
                         .Forms.RemoveAt(.Forms.Count - 1)
+                        CType(.Forms(.Forms.Count - 1), Form).Dispose()
                         .Forms(.Forms.Count - 1) = Nothing
                         .Forms.RemoveAt(.Forms.Count - 1)
 

@@ -149,7 +149,7 @@ Friend Class FLdifItemSetting
                     grpItemSetting.Height = grpItemSetting.Height - Panel313.Height
                     grpItemSetting.Height = grpItemSetting.Height - Panel314.Height
                     Panel3.Height = Panel3.Height - Panel313.Height
-                    Panel3.Height = Panel3.Height - Panel313.Height
+                    Panel3.Height = Panel3.Height - Panel314.Height
 
                     myItemSettingCount = 2
                 Case Constant.Fixed.EImportItem.USER
@@ -858,6 +858,7 @@ Friend Class FLdifItemSetting
             myFileImportData.SettingData.LdfSetting.CodePageManualCode = 0
             myFileImportData.SettingData.LdfSetting.CodePageManualName = ""
         End If
+        frmDlg.Dispose()
 
         ' The label shows the stored name, and chkData tests it for emptiness.
         lblCodePageManual_No.Text = myFileImportData.SettingData.LdfSetting.CodePageManualName

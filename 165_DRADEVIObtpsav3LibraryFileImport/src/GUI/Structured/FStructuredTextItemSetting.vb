@@ -1072,13 +1072,13 @@ Friend Class FStructuredTextItemSetting
 
                 Dim intColIndex As Integer
 
-                For intColIndex = 0 To myFileImportData.SettingData.FileData.CsvData.GetLowerBound(1)
+                For intColIndex = 0 To myFileImportData.SettingData.FileData.CsvData.GetUpperBound(1)
                     If myFileImportData.SettingData.FileData.CsvData(0, intColIndex) <> "" Then
                         Exit For
                     End If
                 Next
 
-                If intColIndex > myFileImportData.SettingData.FileData.CsvData.GetLowerBound(1) Then
+                If intColIndex > myFileImportData.SettingData.FileData.CsvData.GetUpperBound(1) Then
                     Cursor.Current = Cursors.Default
                     Me.txtDelimiter.Focus()
                     MessageUtl.Warning(Me, Me.myGetResource(25))
