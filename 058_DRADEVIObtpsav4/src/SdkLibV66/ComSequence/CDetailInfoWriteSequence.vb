@@ -182,8 +182,10 @@ Namespace SdkLibV66.ComSequence
                 ' is disabled, and both are restored on either answer.
                 If auditLogStatus = EAuditLogStatus.Full Then
                     Dim msg As New CMessageBox
-                    progressResume()
+                    progressSuspend()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    progressResume()
+                    Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 ElseIf auditLogStatus = EAuditLogStatus.NearFull Then
                     Dim msg As New CMessageBox
@@ -1754,8 +1756,8 @@ Namespace SdkLibV66.ComSequence
                 Me.m_CountDownValue = Convert.ToInt32(50)
                 ' At most 7200 ticks of 3 seconds each, about 6 hours, even while status reports
                 ' keep arriving. The loop ends early when the final result report has arrived or
-                ' when the countdown refreshed by the callback reaches zero. Either way
-                ' m_PackageWriteResult is returned as it stands.
+                ' when the countdown refreshed by the callback reaches zero. Unless the final
+                ' result report has arrived, the package write is reported as failed.
                 For i As Integer = 1 To TIMEOUT
                     If Me.m_ReceivedRptCallback Then
                         Exit For
@@ -1770,7 +1772,7 @@ Namespace SdkLibV66.ComSequence
 
                 Next i
 
-                Return m_PackageWriteResult
+                Return Me.m_ReceivedRptCallback AndAlso m_PackageWriteResult
 
             Catch ex As Exception
                 Return False
