@@ -57,7 +57,7 @@ Namespace SdkLibV66.ExecutableTask
         Private m_ExecuteResult As Boolean
         ''' <summary>
         ''' TaskEnd is raised in Finally, so listeners always get it, even when an exception is
-        ''' swallowed. If an exception hits before m_ExecuteResult is set, it stays False.
+        ''' swallowed. An exception leaves m_ExecuteResult False.
         ''' </summary>
         Public Sub Execute() Implements IExecutableTask.Execute
             Try
@@ -79,6 +79,7 @@ Namespace SdkLibV66.ExecutableTask
                     If Me.m_targetDevice Is Nothing Then
                         result = False
                         Me.m_ExecuteResult = False
+                        Me.m_targetDevice = New DataObject_V66.CDevice
                     Else
                         result = True
                         Me.m_ExecuteResult = True
@@ -151,6 +152,7 @@ Namespace SdkLibV66.ExecutableTask
                 End If
 
             Catch ex As Exception
+                Me.m_ExecuteResult = False
             Finally
 
                 RaiseEvent TaskEnd()
@@ -158,9 +160,9 @@ Namespace SdkLibV66.ExecutableTask
         End Sub
         ''' <summary>
         ''' Connects, warns about SSL or its absence, logs in and fetches the selected data. Each
-        ''' failure path sets LastError and returns False. An exception is swallowed and also ends
-        ''' in False, the function's default. The Finally block always maps LastError to
-        ''' m_ErrorCode, logs out and closes the logger.
+        ''' failure path sets LastError and returns False. An exception is swallowed, gives
+        ''' FAIL_OTHER and also ends in False, the function's default. The Finally block maps a
+        ''' set LastError to m_ErrorCode, logs out and closes the logger.
         ''' </summary>
         Public Function LoadDeviceInfo() As Boolean
 
@@ -189,6 +191,7 @@ Namespace SdkLibV66.ExecutableTask
                         ' disabled.
                         progressSuspend()
                         If wdlg.ShowDialog(Me.m_Parent) = Windows.Forms.DialogResult.Cancel Then
+                            wdlg.Dispose()
                             progressResume()
                             Me.LastError = CSdkSequence.ESDKLIBERROR.USER_CANCEL
                             Return False
@@ -197,6 +200,7 @@ Namespace SdkLibV66.ExecutableTask
                         ' The dialog may have changed the connection settings, so its copy
                         ' replaces ours before reconnecting.
                         Me.m_DeviceManagementInfo = wdlg.DeviceManagementInfoData
+                        wdlg.Dispose()
                         If Me.Connect(Me.m_DeviceManagementInfo) = False Then
                             Me.LastError = CSdkSequence.ESDKLIBERROR.CONNECT
                             Return False
@@ -223,6 +227,7 @@ Namespace SdkLibV66.ExecutableTask
                     If wdlg.ShowDialog(Me.m_Parent) = Windows.Forms.DialogResult.Yes Then
                         Me.m_DeviceManagementInfo.OpenApiInfo.ConfirmedSsl = True
                     Else
+                        wdlg.Dispose()
                         progressResume()
                         Me.LastError = CSdkSequence.ESDKLIBERROR.USER_CANCEL
                         Return False
@@ -241,10 +246,12 @@ Namespace SdkLibV66.ExecutableTask
                     ' Only OK continues. Any other answer is a user cancel.
                     If wdlg.ShowDialog(Me.m_Parent) = Windows.Forms.DialogResult.OK Then
                     Else
+                        wdlg.Dispose()
                         progressResume()
                         Me.LastError = CSdkSequence.ESDKLIBERROR.USER_CANCEL
                         Return False
                     End If
+                    wdlg.Dispose()
                     progressResume()
                 End If
 
@@ -268,11 +275,13 @@ Namespace SdkLibV66.ExecutableTask
                     wdlg.DeviceManagementInfo = Me.m_DeviceManagementInfo
                     progressSuspend()
                     If wdlg.ShowDialog(Me.m_Parent) = Windows.Forms.DialogResult.Cancel Then
+                        wdlg.Dispose()
                         progressResume()
                         Me.LastError = CSdkSequence.ESDKLIBERROR.USER_CANCEL
                         Return False
                     End If
                     Me.m_DeviceManagementInfo = wdlg.DeviceManagementInfo
+                    wdlg.Dispose()
                     progressResume()
 
                 Next
@@ -346,6 +355,7 @@ Namespace SdkLibV66.ExecutableTask
                 Return True
 
             Catch ex As Exception
+                Me.m_ErrorCode = IExecutableTask.EErrorCode.FAIL_OTHER
             Finally
                 ' Runs on every exit, including connect, login and cancel failures, so Logout is
                 ' always attempted. It waits before and after Logout when AFTER_LOGIN_WAIT is
