@@ -300,27 +300,28 @@ Namespace SdkLibV66.ComSequence
 					Return False
 				End If
 
-				' PauseProgress(True) and PauseProgress(False) bracket each modal dialog. A full
+				' PauseProgress(False) and PauseProgress(True) bracket each modal dialog. A full
 				' audit log ends the restore. A near-full log asks the user, and No cancels with
 				' USER_CANCEL.
 				If auditLogStatus = EAuditLogStatus.Full Then
                     '//++++DefectNo.018 2016.03.18 MODISTART
                     Dim MsgBox As New CMessageBox
 
-                    RaiseEvent PauseProgress(True)
+                    RaiseEvent PauseProgress(False)
 
                     CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
-                    RaiseEvent PauseProgress(False)
+                    RaiseEvent PauseProgress(True)
                     '//++++DefectNo.018 2016.03.18 MODIFINISH
+                    LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 Else
                     If auditLogStatus = EAuditLogStatus.NearFull Then
                         '//++++DefectNo.018 2016.03.18 MODISTART
                         Dim MsgBox As New CMessageBox
 						'//++++DefectNo.018 2016.03.18 MODIFINISH
-                        RaiseEvent PauseProgress(True)
+                        RaiseEvent PauseProgress(False)
                         If CMessageBox.ShowYesNoWarning(Me.m_Parent, "WARNING_LOG_NEARFULL") = DialogResult.No Then
-                            RaiseEvent PauseProgress(False)
+                            RaiseEvent PauseProgress(True)
                             LastError = ESDKLIBERROR.USER_CANCEL
                             Return False
                         End If

@@ -262,11 +262,11 @@ Namespace SdkLibV66.ComSequence
                 If BERASE_LOGStatus = EAuditLogStatus.Full Then
                     ' 777 Update for support multi-language: 20130709, start
                     Dim msgbox As New DRADEVIO.bt.psa.v4.SdkLibV66.Gui.Utility.CMessageBox
-                    ' Progress is resumed before the error box, and the box runs without
-                    ' suspending.
-                    progressResume()
+                    progressSuspend()
                     DRADEVIO.bt.psa.v4.SdkLibV66.Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    progressResume()
                     ' 777 Update for support multi-language: 20130709, end
+                    Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 ElseIf BERASE_LOGStatus = EAuditLogStatus.NearFull Then
                     ' 777 Update for support multi-language: 20130709, start

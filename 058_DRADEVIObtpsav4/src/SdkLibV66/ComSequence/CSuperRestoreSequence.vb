@@ -526,8 +526,10 @@ Public Class CSuperRestoreSequence
                 ' A full audit log ends the run before anything is written to the device.
                 Case EAuditLogStatus.Full
                     Dim _error As New CMessageBox
-                    progressResume()
+                    progressSuspend()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    progressResume()
+                    LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     m_result = False
                     Exit Sub
                 Case EAuditLogStatus.NearFull
