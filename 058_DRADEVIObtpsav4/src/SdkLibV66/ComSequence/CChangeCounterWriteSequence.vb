@@ -429,9 +429,9 @@ Public Class CChangeCounterWriteSequence
                 If box.ComInf.BoxAttribute.Attribute = "Private" Then
                     If (svrList.Contains(box.ServerName)) Then
                         strServerIndex = Convert.ToInt16(svrList.Item(box.ServerName))
-                        boxXml = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, box.CreateInf.UserName, String.Format("<ServerIndex>{0}</ServerIndex>", strServerIndex.ToString), box.BoxID)
+                        boxXml = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(box.CreateInf.UserName), String.Format("<ServerIndex>{0}</ServerIndex>", strServerIndex.ToString), box.BoxID)
                     Else
-                        boxXml = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, box.CreateInf.UserName, "", box.BoxID)
+                        boxXml = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(box.CreateInf.UserName), "", box.BoxID)
                     End If
                     myLogger.XmlLog("ChangeCounterWriteSequence_ChangeBoxTypeToPrivate_In", boxXml)
                     Dim response As String = m_Req.Request("AppReqChangeUserBoxOwner", WaitSec, TimeoutSec, boxXml)
