@@ -81,6 +81,8 @@ Namespace SdkLibV66.ComSequence
 			'確認
 			If m_targetDevice Is Nothing Then
 				m_ExecuteResult = False
+				RaiseEvent TakEnd()
+				Return
 			End If
 
 			' When counters are not restored, each user and track counter is reset to its defaults

@@ -44,6 +44,8 @@ Public Class CChangeAuthModeWriteLocal
         RaiseEvent NextProgress(10)
         If m_targetDevice Is Nothing Then
             Me.m_ExecuteResult = False
+            RaiseEvent TakEnd()
+            Return
         End If
 
         ' Both snapshots are taken before WriteDeviceInfo changes DeviceDataB02;
