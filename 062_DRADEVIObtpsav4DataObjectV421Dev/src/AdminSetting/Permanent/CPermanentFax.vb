@@ -640,9 +640,9 @@ Namespace AdminSetting.Permanent
                 If Me.myReceiveInfoApportion Is Nothing OrElse Me.myReceiveInfoApportion.Length = 0 Then
                     Return False
                 ElseIf Me.myReceiveInfoApportion.Equals(CPermanentFax.COMMON_ON) Then
-                    Return False
-                Else
                     Return True
+                Else
+                    Return False
                 End If
             End Get
             Set(ByVal Value As Boolean)
@@ -670,9 +670,9 @@ Namespace AdminSetting.Permanent
                 If Me.mySenderInfoApportion Is Nothing OrElse Me.mySenderInfoApportion.Length = 0 Then
                     Return False
                 ElseIf Me.mySenderInfoApportion.Equals(CPermanentFax.COMMON_ON) Then
-                    Return False
-                Else
                     Return True
+                Else
+                    Return False
                 End If
             End Get
             Set(ByVal Value As Boolean)
