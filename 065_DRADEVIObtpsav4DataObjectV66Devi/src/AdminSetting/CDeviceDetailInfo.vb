@@ -87,6 +87,7 @@ Namespace AdminSetting
             myLoadingOption = New CLoadingOption
             myControllerInfList = New CControllerInfList
             mySupportFunction = New CSupportFunction
+            mySensor = New CSensor
             myExtensionFunction = New CExtensionFunction
             mySystemConnection = New CSystemConnection
         End Sub
