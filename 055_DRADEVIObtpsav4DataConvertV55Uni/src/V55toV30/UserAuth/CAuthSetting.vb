@@ -216,9 +216,9 @@ Namespace V55toV30.UserAuth
 								dest.PublicUserSetting.BwPrint.IsPrint = False
 							End If
 
-							' Colour send is turned off only when scan and fax send are both
-							' "Off". This overrides the IsSend value copied above.
-							If "Off" = .EnableScan2 AndAlso "Off" = .EnableFaxSend2 Then
+							' Colour send is turned off unless scan or fax send is "All". This
+							' overrides the IsSend value copied above.
+							If "All" <> .EnableScan2 AndAlso "All" <> .EnableFaxSend2 Then
 								dest.PublicUserSetting.ColorSend.IsSend = False
 							Else
 								dest.PublicUserSetting.ColorSend.IsSend = True

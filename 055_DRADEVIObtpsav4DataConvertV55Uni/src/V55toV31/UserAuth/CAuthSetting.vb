@@ -208,9 +208,9 @@ Namespace V55toV31.UserAuth
                                 dest.PublicUserSetting.BwPrint.IsPrint = False
                             End If
 
-                            ' Colour sending stays allowed unless both scan and fax send are
-                            ' "Off". Scan "Off" with fax send "BlackOnly" still gives True.
-                            If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
+                            ' Colour sending is allowed only when scan or fax send is "All".
+                            ' Scan "Off" with fax send "BlackOnly" gives False.
+                            If .EnableScan2 <> "All" AndAlso .EnableFaxSend2 <> "All" Then
                                 dest.PublicUserSetting.ColorSend.IsSend = False
                             Else
                                 dest.PublicUserSetting.ColorSend.IsSend = True

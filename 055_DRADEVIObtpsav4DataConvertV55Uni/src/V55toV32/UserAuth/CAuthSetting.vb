@@ -225,11 +225,11 @@ Namespace V55toV32.UserAuth
                                 dest.PublicUserSetting.BwPrint.IsPrint = False
                             End If
 
-                            ' Color send is off only when both scan and fax send are "Off". For
+                            ' Color send is off unless scan or fax send is "All". For
                             ' example, EnableScan2 = "Off" with EnableFaxSend2 = "All" keeps it
                             ' on. This overwrites the ColorSend.IsSend copied earlier.
-                            If .EnableScan2 = "Off" AndAlso _
-                               .EnableFaxSend2 = "Off" Then
+                            If .EnableScan2 <> "All" AndAlso _
+                               .EnableFaxSend2 <> "All" Then
                                 dest.PublicUserSetting.ColorSend.IsSend = False
                             Else
                                 dest.PublicUserSetting.ColorSend.IsSend = True

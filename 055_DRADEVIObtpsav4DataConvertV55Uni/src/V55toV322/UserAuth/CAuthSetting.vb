@@ -185,8 +185,8 @@ Public Class CAuthSetting
 							dest.PublicUserSetting.BwPrint.IsPrint = False
 						End If
 
-						'Function LimitのScanまたはFaxの許可がある場合、Color Sendを有効にする
-						If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
+						'Function LimitのScanまたはFaxの許可(All)がある場合、Color Sendを有効にする
+						If .EnableScan2 <> "All" AndAlso .EnableFaxSend2 <> "All" Then
 							dest.PublicUserSetting.ColorSend.IsSend = False
 						Else
 							dest.PublicUserSetting.ColorSend.IsSend = True

@@ -200,8 +200,8 @@ Public Class CAuthSetting
                             dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = False
                         End If
-                        ' Colour sending is turned off only when both scan and fax send are "Off".
-                        If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
+                        ' Colour sending is turned off unless scan or fax send is "All".
+                        If .EnableScan2 <> "All" AndAlso .EnableFaxSend2 <> "All" Then
                             dest.PublicUserSetting.ColorSend.IsSend = False
                         Else
                             dest.PublicUserSetting.ColorSend.IsSend = True

@@ -234,10 +234,9 @@ Namespace V55toV345.UserAuth
 								dest.PublicUserSetting.BwPrint.IsPrint = False
 							End If
 							' プリントスキャン関連
-							If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
-								' Color send is turned off only when scan and fax send are both
-								' "Off". For example, scan "Off" with fax send set to anything
-								' else still gives True.
+							If .EnableScan2 <> "All" AndAlso .EnableFaxSend2 <> "All" Then
+								' Color send is turned off unless scan or fax send is "All". For
+								' example, scan "Off" with fax send "BlackOnly" gives False.
 								dest.PublicUserSetting.ColorSend.IsSend = False
 							Else
 								dest.PublicUserSetting.ColorSend.IsSend = True

@@ -215,9 +215,9 @@ Namespace V55toV40.UserAuth
                             End If
 
                             'ColorSend
-                            If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
-                                ' Colour sending is disabled only when both scan and fax send are
-                                ' "Off". This replaces the IsSend value copied above.
+                            If .EnableScan2 <> "All" AndAlso .EnableFaxSend2 <> "All" Then
+                                ' Colour sending is disabled unless scan or fax send is "All".
+                                ' This replaces the IsSend value copied above.
                                 dest.PublicUserSetting.ColorSend.IsSend = False
                             Else
                                 dest.PublicUserSetting.ColorSend.IsSend = True

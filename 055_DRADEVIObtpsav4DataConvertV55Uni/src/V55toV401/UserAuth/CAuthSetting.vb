@@ -196,10 +196,10 @@ Public Class CAuthSetting
                             dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = False
                         End If
-                        ' Colour sending is turned off only when both scan and fax are "Off". For
+                        ' Colour sending is turned off unless scan or fax is "All". For
                         ' example, Scan "Off" with FaxSend "All" still gives True.
-                        If .EnableScan2 = "Off" _
-                          AndAlso .EnableFaxSend2 = "Off" Then
+                        If .EnableScan2 <> "All" _
+                          AndAlso .EnableFaxSend2 <> "All" Then
                             dest.PublicUserSetting.ColorSend.IsSend = False
                         Else
                             dest.PublicUserSetting.ColorSend.IsSend = True

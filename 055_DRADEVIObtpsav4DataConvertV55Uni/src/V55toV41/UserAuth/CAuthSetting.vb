@@ -250,10 +250,10 @@ Public Class CAuthSetting
                             dest.PublicUserSetting.BwPrint.IsPrint = False
                         End If
 
-                        ' Color sending is disabled only when scan and fax send are both "Off".
-                        ' For example, scan "Off" with any other fax value keeps IsSend True.
-                        If .EnableScan2 = "Off" AndAlso _
-                           .EnableFaxSend2 = "Off" Then
+                        ' Color sending is disabled unless scan or fax send is "All". For
+                        ' example, scan "Off" with fax "BlackOnly" gives IsSend False.
+                        If .EnableScan2 <> "All" AndAlso _
+                           .EnableFaxSend2 <> "All" Then
                             dest.PublicUserSetting.ColorSend.IsSend = False
                         Else
                             dest.PublicUserSetting.ColorSend.IsSend = True

@@ -231,11 +231,11 @@ Namespace V55toV42.UserAuth
 
                         End If
 
-                        ' Colour send is off only when both Scan2 and FaxSend2 are exactly "Off".
-                        ' Example: Scan2 "Off" with FaxSend2 "BlackOnly" gives IsSend True. This
+                        ' Colour send is off unless Scan2 or FaxSend2 is "All".
+                        ' Example: Scan2 "Off" with FaxSend2 "BlackOnly" gives IsSend False. This
                         ' overrides the IsSend value copied above.
-                        If SourceFunction.EnableScan2 = "Off" AndAlso _
-                            SourceFunction.EnableFaxSend2 = "Off" Then
+                        If SourceFunction.EnableScan2 <> "All" AndAlso _
+                            SourceFunction.EnableFaxSend2 <> "All" Then
 
                             dest.PublicUserSetting.ColorSend.IsSend = False
 

@@ -216,11 +216,9 @@ Namespace V55toV421.UserAuth
                                 End If
                             End If
                             'Send option
-                            If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
-                                ' This branch is reached only when Scan and FaxSend are both
-                                ' exactly "Off". If either holds any other value, sending stays
-                                ' on; for example, Scan "Off" with FaxSend Nothing still gives
-                                ' True.
+                            If .EnableScan2 <> "All" AndAlso .EnableFaxSend2 <> "All" Then
+                                ' This branch is reached unless Scan or FaxSend is "All"; for
+                                ' example, Scan "Off" with FaxSend "BlackOnly" gives False.
                                 dest.PublicUserSetting.ColorSend.IsSend = False
                             Else
                                 dest.PublicUserSetting.ColorSend.IsSend = True

@@ -257,8 +257,8 @@ Namespace V55toV422.UserAuth
                             End If
 
                             'スキャンかファクス送信機能を使えるならカラー送信をOnにする
-                            If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
-                                ' Colour send is off only when scan and fax send are both "Off".
+                            If .EnableScan2 <> "All" AndAlso .EnableFaxSend2 <> "All" Then
+                                ' Colour send is off unless scan or fax send is "All".
                                 ' For example, Scan2 "Off" with FaxSend2 "All" still enables it.
                                 dest.PublicUserSetting.ColorSend.IsSend = False
                             Else

@@ -186,10 +186,10 @@ Namespace V55toV51.UserAuth
 
                         End If
 
-                        ' Color send is turned off only when both scan and fax send are "Off". One
-                        ' "Off" alone leaves it on.
-                        If (srcFunctionLimit.EnableScan2 = "Off") _
-                        AndAlso (srcFunctionLimit.EnableFaxSend2 = "Off") Then
+                        ' Color send is turned off unless scan or fax send is "All"; "BlackOnly"
+                        ' gives no colour.
+                        If (srcFunctionLimit.EnableScan2 <> "All") _
+                        AndAlso (srcFunctionLimit.EnableFaxSend2 <> "All") Then
                             dest.PublicUserSetting.ColorSend.IsSend = False
                         Else
                             dest.PublicUserSetting.ColorSend.IsSend = True

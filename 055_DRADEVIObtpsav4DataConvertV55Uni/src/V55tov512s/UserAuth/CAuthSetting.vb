@@ -249,9 +249,9 @@ Namespace V55tov512s.UserAuth
                                 dest.PublicUserSetting.BwPrint.IsPrint = False
                             End If
 
-                            ' ColorSend.IsSend is False only when both scan and fax send are
-                            ' exactly "Off". This overrides the value copied into ColorSend above.
-                            If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
+                            ' ColorSend.IsSend is False unless scan or fax send is "All". This
+                            ' overrides the value copied into ColorSend above.
+                            If .EnableScan2 <> "All" AndAlso .EnableFaxSend2 <> "All" Then
                                 dest.PublicUserSetting.ColorSend.IsSend = False
                             Else
                                 dest.PublicUserSetting.ColorSend.IsSend = True
