@@ -44,9 +44,9 @@ Public Class CUser
         iEditCount = 0
         iSetCount = 0
         With destList
-            ' Nothing is converted and 0 is returned unless intStartIndex is below Count - 1; e.g.
-            ' with Count = 5 the start index must be 3 or less.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is converted and 0 is returned unless intStartIndex is at most Count - 1; e.g.
+            ' with Count = 5 the start index must be 4 or less.
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case EEditFlag65.Modified, EEditFlag65.Deleted
@@ -67,6 +67,7 @@ Public Class CUser
                         Select Case tmpInfo.EditFlag
                             Case EEditFlag30.Registered, EEditFlag30.Appended, EEditFlag30.Deleted
                                 'If EditFlag = 3:[None] or 0:[Append] or 1:[DeleteAppend] then convert 
+                                If iSetCount >= iEditCount Then Exit For
                                 ConvertItem(tmpInfo, .Item(iArray(iSetCount)), oAppOption)
                                 iSetCount = iSetCount + 1
                             Case Else

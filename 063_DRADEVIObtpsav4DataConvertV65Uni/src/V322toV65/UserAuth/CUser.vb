@@ -42,7 +42,7 @@ Namespace V322toV65.UserAuth
                 '-----------------------------------------------------------
                 '   ①　移し先の配列に変更データがあるかチェックする
                 '-----------------------------------------------------------
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case destList(i).EditFlag
                             Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -65,6 +65,7 @@ Namespace V322toV65.UserAuth
                             Select Case oItemSource.EditFlag
                                 Case datacommon.EEditFlag.Appended, datacommon.EEditFlag.Modified, datacommon.EEditFlag.Deleted
                                     '   ②－（イ）　変換元データに変更があれば、移し先をキーにして移し先データをチェックする
+                                    If intSourceIndexCounter >= intDestIndexCounter Then Exit For
                                     Call ConvertItem(oItemSource, destList(intDestIndexList(intSourceIndexCounter)), oAppOption)
                                     intSourceIndexCounter += 1
                             End Select

@@ -64,7 +64,7 @@ Namespace V32toV65.UserAuth
             With destList
                 ' Flagged entries are searched only from intStartIndex onward. Earlier entries are
                 ' never rewritten.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intTargetIndex = intStartIndex To .Count - 1
                         Select Case .Item(intTargetIndex).EditFlag
                             Case EEditFlag.Appended, EEditFlag.Modified
@@ -88,6 +88,7 @@ Namespace V32toV65.UserAuth
                                      DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     '検索時の取得したオブジェクトcreate/updateコマンドの書き換え
+                                    If iCount >= iTargetIndex Then Exit For
                                     CTrack.ConvertItem(wkSource, .Item(TargetArray(iCount)))
                                     iCount += 1
                             End Select

@@ -47,7 +47,7 @@ Namespace V34toV65.UserAuth
 
 			With destList
 				'Get MargeData index.
-				If intStartIndex < destList.Count - 1 Then
+				If intStartIndex <= destList.Count - 1 Then
 					' Collect, in order, the indexes of destination entries marked Delete or
 					' Edited; these are the only slots that source entries may overwrite.
 					For i = intStartIndex To destList.Count - 1
@@ -76,6 +76,7 @@ Namespace V34toV65.UserAuth
 									, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
 
 									'ModelData copy.
+									If k >= intArraySize Then Exit For
 									ConvertItem(sourceItem, .Item(intDestIndex(k)), oAppOption)
 									k = k + 1
 								Case Else

@@ -49,9 +49,9 @@ Namespace V422toV65.UserAuth
             '移行先TrackInfoコレクションのEditFlagがNoneまたはNotSpecified（データが入っていない）アイテムの取得
             With destList
                 ' Free slots are destination items from intStartIndex onward whose EditFlag is
-                ' None or NotSpecified. When intStartIndex is the last index or beyond, no slot is
+                ' None or NotSpecified. When intStartIndex is beyond the last index, no slot is
                 ' searched and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     'コピー先のインデックスのリストの作成
                     For i As Integer = intStartIndex To .Count - 1
                         ' The None and NotSpecified cases are empty on purpose. They fall out of

@@ -20,9 +20,9 @@ Public Class CTrack
         Dim intCnt2 As Integer = 0
         Dim intCnt As Integer = 0
         With destList
-            ' Free slots are only searched when intStartIndex is below Count - 1; otherwise
+            ' Free slots are only searched when intStartIndex is at most Count - 1; otherwise
             ' nothing is filled and 0 is returned.
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
                 ' Collects, in ascending order, the indexes of target entries flagged Delete or
                 ' Empty, which may be overwritten.
                 For lngCnt As Integer = intStartIndex To (.Count - 1)

@@ -41,7 +41,7 @@ Public Class CTrack
         With destList
 
             ' Index結果を元に追加されているかどうかを判定する。
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
 
                 For i = intStartIndex To .Count - 1
                     ' Only Change and Add select a slot. The empty Case branches fall through to
@@ -71,6 +71,7 @@ Public Class CTrack
                                 ' slots in source order, so the n-th such source entry overwrites
                                 ' the entry at intTarget(n). Source entries with any other flag
                                 ' are skipped and use up no slot.
+                                If intAddCount >= intCount Then Exit For
                                 ConvertItem(source, .Item(intTarget(intAddCount)), IsMonochrome)
                                 intAddCount += 1
                         End Select

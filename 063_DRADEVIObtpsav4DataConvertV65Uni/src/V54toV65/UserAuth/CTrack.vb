@@ -51,7 +51,7 @@ Public Class CTrack
 
         With destList
             '----create find list ---
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For index = intStartIndex To .Count - 1
                     ' Only slots flagged Reflect or None can receive data. Slots with any other
                     ' flag are skipped and keep their content.
@@ -77,6 +77,7 @@ Public Class CTrack
                     ' decides which slot it lands in.
                     Select Case item.EditFlag
                         Case EEditFlag.Registered, EEditFlag.Registered, EEditFlag.Registered
+                            If intSoruceIndex >= intTargetIndex Then Exit For
                             ConvertItem(item, .Item(intTarget(intSoruceIndex)), IsMonochrome)
                             intSoruceIndex += 1
                     End Select

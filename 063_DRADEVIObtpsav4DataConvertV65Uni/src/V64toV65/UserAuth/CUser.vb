@@ -54,9 +54,9 @@ Public Class CUser
         intCheckCount = 0
 
         With destList
-            ' The scan runs only when intStartIndex is below Count - 1. For example, with Count 5,
-            ' a start index of 4 or more skips the scan, leaves destList unchanged and returns 0.
-            If (intStartIndex < (.Count - 1)) Then
+            ' The scan runs only when intStartIndex is at most Count - 1. For example, with Count 5,
+            ' a start index of 5 or more skips the scan, leaves destList unchanged and returns 0.
+            If (intStartIndex <= (.Count - 1)) Then
                 'search changed item index from begin
                 For i = intStartIndex To .Count - 1
                     ' Indices of UPDATE and DELETE items are collected in ascending order. They
@@ -79,14 +79,14 @@ Public Class CUser
                 If intItemIndexCount > 0 Then
                     ' Source items flagged NO_CHANGE, CREATE or UPDATEALL are paired with the
                     ' collected slots in order, so the nth such item fills the nth slot. Items
-                    ' with other flags use no slot. If more source items qualify than slots were
-                    ' found, aryItemIndex(intCheckCount) throws IndexOutOfRangeException.
+                    ' with other flags use no slot. Items beyond the slots found are not written.
                     For Each userInfo In sourceList
                         Select Case userInfo.EditFlag
                             Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                 DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The slot object itself is filled, so the returned reference is
                                 ' not needed here.
+                                If intCheckCount >= intItemIndexCount Then Exit For
                                 ConvertItem(userInfo, .Item(aryItemIndex(intCheckCount)), oAppOption, IsMonochrome)
                                 intCheckCount += 1
                         End Select
