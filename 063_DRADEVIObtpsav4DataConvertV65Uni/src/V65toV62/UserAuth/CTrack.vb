@@ -57,9 +57,9 @@ Namespace V65toV62.UserAuth
 			Dim intCount As Integer = 0
 			Dim intSetCount As Integer = 0
 
-			' MoveCollection does nothing and returns 0 unless intStartIndex is below the last
+			' MoveCollection does nothing and returns 0 unless intStartIndex is at most the last
 			' index of destList.
-			If intStartIndex < destList.Count - 1 Then
+			If intStartIndex <= destList.Count - 1 Then
 
 				' Collect, in order, the positions of dest entries flagged Edited or Appended.
 				' Only these slots are overwritten, and every other dest entry stays as it is.
@@ -77,13 +77,15 @@ Namespace V65toV62.UserAuth
 
 				If intCount > 0 Then
 					' Source items flagged Edited, Appended or None each take the next collected
-					' slot in order. Items with any other flag are skipped and take no slot.
+					' slot in order, until the slots are used up. Items with any other flag are
+					' skipped and take no slot.
 					For Each item As V65.Device.UserAuth.CTrackInfo In sourceList
 						Select Case item.EditFlag
 							Case V65.Device.Common.CEnumDefine.EEditFlag.Modified _
 							   , V65.Device.Common.CEnumDefine.EEditFlag.Appended _
 							   , V65.Device.Common.CEnumDefine.EEditFlag.Registered
 
+								If intSetCount >= intCount Then Exit For
 								ConvertItem(item, destList(intIndex(intSetCount)), oAppOption, IsMonochrome)
 								intSetCount += 1
 
