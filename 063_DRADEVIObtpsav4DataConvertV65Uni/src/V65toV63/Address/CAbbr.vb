@@ -60,9 +60,10 @@ Namespace V65toV63.Address
                                     Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                                         ' Each qualifying source item takes the next slot index in
                                         ' order; the slot array holds only as many indexes as
-                                        ' slots were found.
+                                        ' slots were found, and items beyond them are not written.
                                         If IsEnableSendMode(sourceListItem) = True _
                                         Then
+                                            If intAbbrCount >= intTotalAbbrCount Then Exit For
                                             ' 指定された位置にデータを入れていく
                                             ConvertItem(sourceListItem, destList(aryDestOrignalAbbrList(intAbbrCount)))
                                             intAbbrCount += 1

@@ -57,7 +57,7 @@ Namespace V65toV63.UserAuth
 
             With destList
                 '***属性値が未設定の場合
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
 
                     ' Destination entries flagged SAVE or DEL from intStartIndex onward become the
                     ' slots to overwrite, kept in ascending index order.
@@ -88,6 +88,7 @@ Namespace V65toV63.UserAuth
                                      V65.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The existing destination entry is overwritten in place, so
                                     ' its position in destList is kept.
+                                    If intArrayIndex >= intInsertIndex Then Exit For
                                     Call ConvertItem(userInfo, .Item(aryInsertIndex(intArrayIndex)), oAppOption)
                                     intArrayIndex += 1
                             End Select

@@ -48,7 +48,7 @@ Public Class CUser
         With destList
 
             '開始フィールドの判定
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
 
                 ' Records, in order, the indices of destination items from intStartIndex onward
                 ' that are flagged AddNew or Modified. For example, with 5 items, intStartIndex 1
@@ -77,9 +77,9 @@ Public Class CUser
 
                                 ' Pairing is by position. The nth flagged source item overwrites
                                 ' the nth recorded destination item, so with intArray {2, 4} the
-                                ' first goes into item 2 and the second into item 4. The number of
-                                ' flagged source items must not exceed intCount, or
-                                ' intArray(intReadCount) is out of range.
+                                ' first goes into item 2 and the second into item 4. Flagged source
+                                ' items beyond intCount are not written.
+                                If intReadCount >= intCount Then Exit For
                                 ConvertItem(oUserInfo, .Item(intArray(intReadCount)), oAppOption)
 
                                 intReadCount += 1
