@@ -36,4 +36,21 @@ Public Class V65ConvertTests
         Assert.Equal("bob", v20Data.Authentication.UserCollection(1).AuthUserSetting.UserName)
     End Sub
 
+    <Fact>
+    Public Sub ActiveDirectoryDomainWithEmptyEntryConvertsUnregistered()
+        Dim v30Data As V30.CDeviceData = V31ConvertTests.NewV30Data()
+        v30Data.Authentication.AuthSetting.AuthMode.AuthType = "Server"
+        Dim server = v30Data.Authentication.AuthSetting.AuthMode.ServerSetting
+        server.ServerType = "ActiveDirectory"
+        Dim domain As New V30.UserAuth.Parameter.CActiveDirectoryDomainInfo
+        domain.Index = "2"
+        domain.Entry = ""
+        domain.ActiveDirectoryDomain = "branch.example"
+        server.ActiveDirectoryDomainInfoList.Add(domain)
+
+        Dim servers = V30toV65.CConvertDevice.DataDatatoV65(v30Data, New CAppOption, False).Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList
+        Assert.Equal("branch.example", servers(1).ServerName)
+        Assert.False(servers(1).IsEntryInfo)
+    End Sub
+
 End Class
