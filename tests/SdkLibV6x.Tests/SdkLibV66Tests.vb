@@ -1,4 +1,5 @@
 Imports DRADEVIO.bt.psa.v4.DataObjectV66
+Imports EditFlag = DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag
 Imports DRADEVIO.bt.psa.v4.SdkLibV66.PublicInterface
 
 ''' <summary>SdkLibV66 (058): its load through CLoadController against the stand-in device.</summary>
@@ -11,10 +12,11 @@ Public Class SdkLibV66Tests
         m_Device.Dispose()
     End Sub
 
-    Private Function Load() As CLoadController
+    Private Function Load(Optional ByVal device As StandInDevice = Nothing) As CLoadController
+        Dim stand As StandInDevice = If(device, m_Device)
         Dim controller As CLoadController = Nothing
         StandInDevice.OnUiThread(Sub()
-                                     controller = New CLoadController(m_Device.Folder, m_Device.Folder, "key", m_Device.DeviceInfo("12345678"), Nothing, False, False, True)
+                                     controller = New CLoadController(stand.Folder, stand.Folder, "key", stand.DeviceInfo("12345678"), Nothing, False, False, True)
                                      controller.Execute()
                                  End Sub)
         Return controller
@@ -32,6 +34,34 @@ Public Class SdkLibV66Tests
         Dim data As Device.CDeviceData = controller.Device.DeviceDataB02
         Assert.Equal({"Sales", "Support", "Accounts"}, Names(data))
         Assert.Equal({"alice", "bob"}, data.Authentication.UserCollection.Cast(Of Device.UserAuth.CUserInfo)().Select(Function(u) u.AuthUserSetting.UserName).ToArray())
+    End Sub
+
+    Private Shared Function GroupNames(ByVal data As Device.CDeviceData) As String()
+        Return data.Address.GroupAbbrCollection.Cast(Of Device.Address.CGroupAbbr)().Select(Function(g) g.Name).Where(Function(n) Not String.IsNullOrEmpty(n)).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub WriteDeletesAGroupOnADeviceWithGroupsButNoAbbreviatedEntries()
+        Dim data As String = Path.Combine(m_Device.Folder, "device-groups.xml")
+        File.WriteAllText(data, File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device6x.xml")) _
+            .Replace("<Abbr><Support>true<", "<Abbr><Support>false<") _
+            .Replace("<GroupAbbr List=""GroupAbbr"" Key=""GroupAbbrNo"" />", "<GroupAbbr List=""GroupAbbr"" Key=""GroupAbbrNo""><GroupAbbr><GroupAbbrNo>1</GroupAbbrNo><Name>Office</Name><SendGroup>Scan</SendGroup><AbbrNoList /></GroupAbbr></GroupAbbr>"))
+        Using device As New StandInDevice(data)
+            Dim target As CDevice = Load(device).Device
+            Assert.Equal({"Office"}, GroupNames(target.DeviceDataB02))
+            target.DeviceData = target.DeviceDataB02.Copy()
+            target.DeviceDataB01 = target.DeviceDataB02.Copy()
+            target.DeviceData.Address.GroupAbbrCollection.Cast(Of Device.Address.CGroupAbbr)().First(Function(g) g.Name = "Office").EditFlag = EditFlag.Deleted
+
+            Dim writer As CWriteController = Nothing
+            StandInDevice.OnUiThread(Sub()
+                                         writer = New CWriteController(device.Folder, device.Folder, "key", target, device.DeviceInfo("12345678"), False, False, Nothing)
+                                         writer.Execute()
+                                     End Sub)
+
+            Assert.True(writer.LoadResult, writer.LastError.ToString())
+            Assert.Empty(GroupNames(Load(device).Device.DeviceDataB02))
+        End Using
     End Sub
 
 End Class
