@@ -64,4 +64,22 @@ Public Class SdkLibV66Tests
         End Using
     End Sub
 
+    ''' <summary>Calls one of the SdkLib's reply readers (Utility.CMessageUtility, a name that every SdkLib holds).</summary>
+    Private Shared Function Read(ByVal name As String, ByVal args() As Object) As Object
+        Return GetType(CLoadController).Assembly.GetType("DRADEVIO.bt.psa.v4.Utility.CMessageUtility").GetMethod(name).Invoke(Nothing, args)
+    End Function
+
+    <Fact>
+    Public Sub RepliesAreReadPerEntryAndFaultsWithoutNamespace()
+        Dim counters As New Device.AdminInfo.CDeviceCounterInfo
+        Dim args() As Object = {"<UserCounterInfo><TotalCounterList><TotalCounter><Type/><Count>3</Count></TotalCounter><TotalCounter><Type>Color</Type><Count>7</Count></TotalCounter></TotalCounterList>" &
+                                "<CopyCounterList><CopyCounter><Type>Black</Type></CopyCounter><CopyCounter><Type>Color</Type><Count>5</Count></CopyCounter></CopyCounterList></UserCounterInfo>", "urn:m", counters}
+        Assert.True(CBool(Read("SetCounter_Total", args)))
+        Assert.Equal("Color 7", counters.TotalCounterInfoList(1).Type & " " & counters.TotalCounterInfoList(1).Count)
+        Assert.Equal("Color 5", counters.CopyCounterInfoList(1).Type & " " & counters.CopyCounterInfoList(1).Count)
+
+        Dim fault As Object = Read("GetFault", {"<Envelope><Body><Fault><faultcode>Client</faultcode><detail><m:Result xmlns:m=""urn:m""><ResultInfo>Error</ResultInfo><FaultRequest>R</FaultRequest><ErrorDetails>Locked</ErrorDetails></m:Result></detail></Fault></Body></Envelope>", "urn:m"})
+        Assert.Equal("Client Locked", fault.faultcode & " " & fault.detail.Result.ErrorDetails)
+    End Sub
+
 End Class
