@@ -51,8 +51,8 @@ Friend Class WizardDriver
                 modes.SetItemChecked(0, True)
             End If
         End If
-        ' The LDIF page, too, sets itself up on its first activation.
-        If dialog.GetType().Name = "FLdifItemSetting" AndAlso Not CBool(dialog.GetType().GetField("myActivate", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)) Then Activate(dialog)
+        ' The LDIF and structured-text pages, too, set themselves up on their first activation.
+        If (dialog.GetType().Name = "FLdifItemSetting" OrElse dialog.GetType().Name = "FStructuredTextItemSetting") AndAlso Not CBool(dialog.GetType().GetField("myActivate", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)) Then Activate(dialog)
         Select Case dialog.GetType().Name
             Case "MessageBoxForm"
                 Messages.Add(CStr(dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)))
@@ -73,7 +73,7 @@ Friend Class WizardDriver
                     CType(Find(dialog, "btnSet_Acs"), Button).PerformClick()
                 Next
                 Click(dialog, Find(dialog, "btnNext_Acs"))
-            Case "FLdifItemSetting", "FFileImportFileSelecter"
+            Case "FLdifItemSetting", "FStructuredTextItemSetting", "FFileImportFileSelecter"
                 Click(dialog, Find(dialog, "btnNext_Acs"))
             Case "FFileImportSelectRecord"
                 Dim list As ListView = CType(Find(dialog, "lstData"), ListView)
