@@ -44,6 +44,22 @@ Public Class FileImportV40Tests
     End Sub
 
     <Fact>
+    Public Sub StructuredText_UsersImportWhenOnlyALaterRecordHasAName()
+        ' Records end at a line with the delimiter, code 12; the first has no name.
+        Dim text As String = "InternetAddress: anon@example.com" & vbCrLf & ChrW(12) & vbCrLf & "FirstName: bob" & vbCrLf & "InternetAddress: bob@example.com" & vbCrLf
+        Dim result As V40.Data.CResult
+        Using driver As New WizardDriver(False)
+            result = Run(IO.Path.Combine(IO.Path.GetTempPath(), "fileimport-v40-structured"), V2.Constant.Fixed.EImportItem.USER, Nothing, text)
+        End Using
+        Assert.Equal(EStatus.OK, result.Status)
+        ' A record without a name is not listed, so only bob's is imported.
+        Assert.Equal(1, result.DeviceData.UserCollection.Count)
+        Dim user As Hashtable = CType(result.DeviceData.UserCollection(1), Hashtable)
+        Assert.Equal("bob", user(EUserKey.UserName))
+        Assert.Equal("bob@example.com", user(EUserKey.Address))
+    End Sub
+
+    <Fact>
     Public Sub FileCheck_RefusesWhatTheRequestCannotTake()
         ' A file of no known class.
         Assert.Equal(EStatus.ERROR_FILE_FORMAT, Run("C:\data\list.xyz", V2.Constant.Fixed.EImportItem.ABBR, Nothing).Status)
