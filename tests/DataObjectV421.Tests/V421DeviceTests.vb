@@ -70,6 +70,22 @@ Public Class V421DeviceTests
         Assert.Equal("True", record(Array.IndexOf(header, "CreateConditionAuto")))
     End Sub
 
+    <Fact>
+    Public Sub PermanentSettingsReadAndCompareTheirOwnValues()
+        Dim fax As New DRADEVIO.bt.psa.v4.DataObjectV421.Device.AdminSetting.Permanent.CPermanentFax
+        fax.EnableReceiveInfoApportion = True
+        fax.EnableSenderInfoApportion = False
+        Assert.True(fax.EnableReceiveInfoApportion)
+        Assert.False(fax.EnableSenderInfoApportion)
+
+        Dim level As New DRADEVIO.bt.psa.v4.DataObjectV421.Device.AdminSetting.Permanent.COperationLevel
+        level.AddressLock = DRADEVIO.bt.psa.v4.DataObjectV421.Device.AdminSetting.Permanent.COperationLevel.AddressLock_FixedAdmin
+        Dim edited = level.Copy()
+        Assert.True(level.Equals(edited))
+        edited.AddressLock = DRADEVIO.bt.psa.v4.DataObjectV421.Device.AdminSetting.Permanent.COperationLevel.AddressLock_Allow
+        Assert.False(level.Equals(edited))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         IO.File.Delete(myFile)
     End Sub

@@ -78,4 +78,14 @@ Public Class SdkLibV521Tests
         Assert.Equal({"alice", "bob"}, data.Authentication.UserCollection.Cast(Of Device.UserAuth.CUserInfo)().Select(Function(u) u.AuthUserSetting.UserName).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub OperationLevelComparesItsOwnAddressLockValues()
+        Dim level As New Device.AdminSetting.Permanent.COperationLevel
+        level.AddressLock = Device.AdminSetting.Permanent.COperationLevel.AddressLock_PriorityUser
+        Dim edited = level.Copy()
+        Assert.True(level.Equals(edited))
+        edited.AddressLock = Device.AdminSetting.Permanent.COperationLevel.AddressLock_Allow
+        Assert.False(level.Equals(edited))
+    End Sub
+
 End Class

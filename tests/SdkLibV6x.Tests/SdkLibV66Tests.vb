@@ -82,4 +82,13 @@ Public Class SdkLibV66Tests
         Assert.Equal("Client Locked", fault.faultcode & " " & fault.detail.Result.ErrorDetails)
     End Sub
 
+    <Fact>
+    Public Sub PoseidonOnTheSecondBranchIsMonochrome()
+        Dim device As New CDevice
+        device.SysObjectId = "1.3.6.1.4.1.18334.1.2.1.2.1.123.2.1"
+        Assert.True(device.IsMonoMachine)
+        device.SysObjectId = "1.3.6.1.4.1.18334.1.2.1.2.1.130.2.1"
+        Assert.False(device.IsMonoMachine)
+    End Sub
+
 End Class
