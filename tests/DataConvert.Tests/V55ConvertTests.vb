@@ -158,4 +158,17 @@ Public Class V55ConvertTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub PublicUserGetsNoColourSendFromBlackOnlyScanDownFromV55()
+        Dim opt As New CAppOption
+        Dim v55Data As V55.CDeviceData = NewV55Data()
+        Dim limit = v55Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit
+        limit.EnableScan2 = "BlackOnly"
+        limit.EnableFaxSend2 = "Off"
+        Assert.False(V55tov511s.CConvertDevice.DataDatatov511s(v55Data, opt).Authentication.AuthSetting.PublicUserSetting.ColorSend.IsSend)
+        Assert.False(V55toV31.CConvertDevice.DataDataToV31(v55Data, opt).Authentication.AuthSetting.PublicUserSetting.ColorSend.IsSend)
+        limit.EnableFaxSend2 = "All"
+        Assert.True(V55tov511s.CConvertDevice.DataDatatov511s(v55Data, opt).Authentication.AuthSetting.PublicUserSetting.ColorSend.IsSend)
+    End Sub
+
 End Class

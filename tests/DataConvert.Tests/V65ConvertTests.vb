@@ -1,6 +1,7 @@
 Imports V20 = DRADEVIO.bt.psa.v2.DataObject.Device
 Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device
 Imports V30 = DRADEVIO.bt.psa.v3.DataObjectV30.Device
+Imports V40 = DRADEVIO.bt.psa.v4.DataObjectV40.Device
 Imports V65 = DRADEVIO.bt.psa.v4.DataObjectV65.Device
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
 Imports DRADEVIO.bt.psa.v4.DataConvertV65.UnityToUnity
@@ -51,6 +52,24 @@ Public Class V65ConvertTests
         Dim servers = V30toV65.CConvertDevice.DataDatatoV65(v30Data, New CAppOption, False).Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList
         Assert.Equal("branch.example", servers(1).ServerName)
         Assert.False(servers(1).IsEntryInfo)
+    End Sub
+
+    <Fact>
+    Public Sub MoveCollectionUpToV65FillsAStartOnTheLastSlotAndStopsWhenTheSlotsRunOut()
+        ' One destination slot, the start on it: both source users (or tracks) qualify, the first fills it.
+        Dim users As New V65.UserAuth.CUserInfoCollection
+        users.Add(New V65.UserAuth.CUserInfo With {.EditFlag = V65.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V40toV65.UserAuth.CUser.MoveCollection(V40ConvertTests.NewV40Data().Authentication.UserCollection, users, 0, New CAppOption))
+        Assert.Equal("alice", users(0).AuthUserSetting.UserName)
+        users(0).EditFlag = V65.Common.CEnumDefine.EEditFlag.Modified
+        Assert.Equal(1, V30toV65.UserAuth.CUser.MoveCollection(V31ConvertTests.NewV30Data().Authentication.UserCollection, users, 0, New CAppOption))
+
+        Dim v40Tracks = V40ConvertTests.NewV40Data().Authentication.TrackCollection
+        v40Tracks.Add(New V40.UserAuth.CTrackInfo With {.EditFlag = v40Tracks(0).EditFlag})
+        Dim tracks As New V65.UserAuth.CTrackInfoCollection
+        tracks.Add(New V65.UserAuth.CTrackInfo With {.EditFlag = V65.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V40toV65.UserAuth.CTrack.MoveCollection(v40Tracks, tracks, 0))
+        Assert.Equal("Accounting", tracks(0).TrackSetting.TrackName)
     End Sub
 
 End Class
