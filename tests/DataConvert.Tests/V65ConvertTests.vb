@@ -72,4 +72,17 @@ Public Class V65ConvertTests
         Assert.Equal("Accounting", tracks(0).TrackSetting.TrackName)
     End Sub
 
+    <Fact>
+    Public Sub AddressMoveCollectionUpToV65FillsAStartOnTheLastSlotAndStopsWhenTheSlotsRunOut()
+        ' One destination slot, the start on it: all three source entries qualify, the first fills it.
+        Dim v40Abbrs = V40ConvertTests.NewV40Data().Address.AbbrCollection
+        For Each abbr As V40.Address.CAbbr In v40Abbrs
+            abbr.EditFlag = V40.Common.CEnumDefine.EEditFlag.Appended
+        Next
+        Dim abbrs As New V65.Address.CAbbrCollection
+        abbrs.Add(New V65.Address.CAbbr With {.EditFlag = V65.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V40toV65.Address.CAbbr.MoveCollection(v40Abbrs, abbrs, 0))
+        Assert.Equal("Sales", abbrs(0).Name)
+    End Sub
+
 End Class
