@@ -107,9 +107,11 @@ Public Class Plugin170Tests
     Private Function Answering(ByVal action As Action, Optional ByVal answer As Action(Of Form) = Nothing) As List(Of String)
         Dim asked As New List(Of String)
         Dim pressing As New HashSet(Of Form)
+        ' Only the dialogs that the action opens are answered: a tick before its dialog shows finds the one already open.
+        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
-                                   Dim form As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not pressing.Contains(f))
+                                   Dim form As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not pressing.Contains(f) AndAlso Not before.Contains(f))
                                    If form IsNot Nothing AndAlso form.AcceptButton IsNot Nothing AndAlso form.Enabled Then
                                        asked.Add(form.Name)
                                        If answer IsNot Nothing Then answer(form)
