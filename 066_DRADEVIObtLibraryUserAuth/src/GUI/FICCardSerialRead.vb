@@ -258,11 +258,10 @@ Public Class FICCardSerialRead
     Public Property CardIDList() As Specialized.StringCollection
         Set(ByVal value As Specialized.StringCollection)
             m_CardIDList = value
-            ' m_CardTypeList starts as a new collection and is never Nothing here, so setting
-            ' CardIDList replaces the card types with one blank per card ID. Set CardTypeList
-            ' after CardIDList if stored types must be kept.
+            ' When m_CardTypeList is Nothing or empty, setting CardIDList fills it with one blank
+            ' per card ID. Stored types set before CardIDList are kept.
             If (Not (m_CardIDList Is Nothing)) Then
-                If ((Not (m_CardTypeList Is Nothing)) OrElse (m_CardTypeList.Count = 0)) Then
+                If ((m_CardTypeList Is Nothing) OrElse (m_CardTypeList.Count = 0)) Then
                     m_CardTypeList = New Specialized.StringCollection
                     For i As Integer = 0 To (m_CardIDList.Count - 1) Step 1
                         m_CardTypeList.Add("")
@@ -783,8 +782,9 @@ Public Class FICCardSerialRead
             'DO NOT DELETE! This will fix some crash issues after scanning a FeliCa card.
             arithmeticExceptionAvoid()
         End Try
-        ' This line is skipped when a duplicate is refused, because Exit Sub inside the Try leaves
+        ' These lines are skipped when a duplicate is refused, because Exit Sub inside the Try leaves
         ' after the Finally block runs.
+        updateButtonEnable()
         btnReadCardID_Acs.Focus()
     End Sub
 #End Region
@@ -966,12 +966,19 @@ Public Class FICCardSerialRead
             For i As Integer = 0 To m_AuthNoList.Count - 1
 
                 item = ltvUser.Items.Add(m_UserNameList.Item(i))
-                ' The display rules must match those in ReadCardID: HID, MifarePid and LegicPid
-                ' show registered text, and FCF and Ssfc show the first 32 characters.
+                ' The display rules must match those in ReadCardID: HID, HidIClass, MifarePid,
+                ' LegicPid and TypeA read by the multiple-card plugin show registered text, and
+                ' FCF and Ssfc show the first 32 characters.
                 If (m_CardIDList.Item(i).Length > 0) Then
                     Select Case m_CardType
-                        Case CARD_HID, CARD_MIFAREPID, CARD_LEGICPID
+                        Case CARD_HID, CARD_HIDICLASS, CARD_MIFAREPID, CARD_LEGICPID
                             item.SubItems.Add(CResourceUtility.getResource("EditMode_Registered"))
+                        Case CARD_TYPEA
+                            If (Not m_TypeAPluginMode.Equals(CARD_MIFARE)) AndAlso (Not m_TypeAPluginMode.Equals("Legic")) AndAlso m_MultiplePlugin.IsInstalled() Then
+                                item.SubItems.Add(CResourceUtility.getResource("EditMode_Registered"))
+                            Else
+                                item.SubItems.Add(m_CardIDList.Item(i))
+                            End If
                         Case CARD_FCFCAMPUS, CARD_FCFGENERAL, CARD_SSFC
                             item.SubItems.Add(getCardUserID(m_CardIDList.Item(i)))
                         Case Else
