@@ -239,19 +239,20 @@ Public Class FICCardSerialRead2
                 ' chosen type becomes the only one requested.
                 m_DeviceCardTypeList.Clear()
 
-                Dim frmSelectSsfc As New FSelectSsfc
-                frmSelectSsfc.IsSelectSsfc = m_IsSelectSsfc
-                If frmSelectSsfc.ShowDialog = Windows.Forms.DialogResult.OK Then
-                    If frmSelectSsfc.CardType.Equals(CCardTypeInfo.ECardType.Ssfc.ToString) Then
-                        m_DeviceCardTypeList.Add(CCardTypeInfo.ECardType.Ssfc)
-                        ' The Ssfc choice is kept only when Ssfc is picked.
-                        m_IsSelectSsfc = frmSelectSsfc.IsSelectSsfc
+                Using frmSelectSsfc As New FSelectSsfc
+                    frmSelectSsfc.IsSelectSsfc = m_IsSelectSsfc
+                    If frmSelectSsfc.ShowDialog = Windows.Forms.DialogResult.OK Then
+                        If frmSelectSsfc.CardType.Equals(CCardTypeInfo.ECardType.Ssfc.ToString) Then
+                            m_DeviceCardTypeList.Add(CCardTypeInfo.ECardType.Ssfc)
+                            ' The Ssfc choice is kept only when Ssfc is picked.
+                            m_IsSelectSsfc = frmSelectSsfc.IsSelectSsfc
+                        Else
+                            m_DeviceCardTypeList.Add(CCardTypeInfo.ECardType.Mifare)
+                        End If
                     Else
-                        m_DeviceCardTypeList.Add(CCardTypeInfo.ECardType.Mifare)
+                        Exit Sub
                     End If
-                Else
-                    Exit Sub
-                End If
+                End Using
             End If
 
             ' Set on every read, so the KeyBoardEmulation switch below applies to this call only.
@@ -298,6 +299,7 @@ Public Class FICCardSerialRead2
 
         ' Also runs when an exception was caught, and then restores the selection on the same row.
         updateListView(IsUpdata, nNowFocusItemNo)
+        updateButtonEnable()
 
         btnReadCardID_Acs.Focus()
     End Sub
