@@ -119,6 +119,9 @@ Namespace Resource
             resourceID = sRootNamespace + "." + target.Name
 
             Dim text As String = getResource(resourceID)
+            If text Is Nothing Then
+                text = target.Text
+            End If
             Return text
 
         End Function
@@ -345,12 +348,12 @@ Namespace Resource
         ''' <remarks></remarks>
         Public Shared Sub SetResource(ByVal _form As Form, ByVal targetControl As Control, Optional ByVal _ToolTip As ToolTip = Nothing, Optional ByVal _Menu As MainMenu = Nothing)
 
-            ' The root is the type full name of targetControl, while the walk still covers every
-            ' control of _form rather than the children of targetControl.
+            ' The root is the type full name of _form, and only targetControl and its children
+            ' are walked.
             Dim con As Control
 
             ' フォーム名取得
-            Dim parentName As String = targetControl.GetType.FullName
+            Dim parentName As String = _form.GetType.FullName
             Dim name As String
             _form.Text = getResource(parentName)
 
@@ -364,30 +367,26 @@ Namespace Resource
                 End If
             Next
 
-            For i As Integer = 0 To _form.Controls.Count - 1
+            con = targetControl
 
-                con = _form.Controls.Item(i)
-
-                ' _ControlにTextプロパティが存在する場合
-                If mySetTextControlNameList.Contains(con.GetType.FullName) Then
-                    ' Nameの末尾に「_No」の場合、処理を回避する
-                    If Not con.Name.EndsWith(NOT_TARGET_SUFFIX) Then
-                        con.Text = getResource(con, parentName)
-                    End If
+            ' _ControlにTextプロパティが存在する場合
+            If mySetTextControlNameList.Contains(con.GetType.FullName) Then
+                ' Nameの末尾に「_No」の場合、処理を回避する
+                If Not con.Name.EndsWith(NOT_TARGET_SUFFIX) Then
+                    con.Text = getResource(con, parentName)
                 End If
+            End If
 
-                ' ToolTipテキスト設定
-                setResourceToolTip(parentName, con, _ToolTip)
+            ' ToolTipテキスト設定
+            setResourceToolTip(parentName, con, _ToolTip)
 
-                If con.GetType.FullName.Equals("System.Windows.Forms.ListView") Then
-                    setResourceListView(parentName, CType(con, System.Windows.Forms.ListView))
-                Else
-                    SetResource(parentName, con.Controls, _ToolTip)
-                End If
+            If con.GetType.FullName.Equals("System.Windows.Forms.ListView") Then
+                setResourceListView(parentName, CType(con, System.Windows.Forms.ListView))
+            Else
+                SetResource(parentName, con.Controls, _ToolTip)
+            End If
 
-                name = ""
-
-            Next
+            name = ""
 
         End Sub
 
