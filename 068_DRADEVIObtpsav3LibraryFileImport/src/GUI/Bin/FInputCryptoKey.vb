@@ -68,7 +68,7 @@ Friend Class FInputCryptoKey
 	End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        DialogResult = System.Windows.Forms.DialogResult.Cancel
+        DialogResult = System.Windows.Forms.DialogResult.OK
         Return
     End Sub
 
