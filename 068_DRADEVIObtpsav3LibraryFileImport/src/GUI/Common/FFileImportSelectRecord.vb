@@ -952,7 +952,7 @@ Friend Class FFileImportSelectRecord
 
         strNewID = Me.GetNewID(objAuthentication)
 
-        With objAuthentication.UserCollection
+        With objAuthentication.TrackCollection
 
             If .Count = 0 Then
 
@@ -965,8 +965,8 @@ Friend Class FFileImportSelectRecord
                 For i = 0 To .Count - 1
 
                     ' CInt throws on an ID that is not a whole number. The index is that of the
-                    ' first user whose ID is larger than the new one. It is -1, meaning append,
-                    ' when there are no users or none is larger.
+                    ' first track whose ID is larger than the new one. It is -1, meaning append,
+                    ' when there are no tracks or none is larger.
                     If CInt(strNewID) < CInt(.Item(i).ID) Then
                         intInsertIndex = i
                         Return
