@@ -47,7 +47,7 @@ Namespace V30toV70.Address
             ' Only destination slots from intStartIndex onward are collected as targets, and only
             ' those flagged SendParam or deleteSendParam. For example, with intStartIndex 2 and
             ' SendParam flags at indexes 3 and 5, the position list is {3, 5}.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 For idxDest = intStartIndex To destList.Count - 1
                     Select Case destList(idxDest).EditFlag
                         Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Deleted
@@ -66,11 +66,11 @@ Namespace V30toV70.Address
                         ' Only Normal, deleteNormal and Lock source entries are moved. Each one
                         ' that passes IsEnableSendMode fills the next collected slot in order.
                         ' With positions {3, 5}, the first two such sources overwrite destList(3)
-                        ' and destList(5), and 2 is returned. There must be at least as many
-                        ' collected slots as qualifying sources, or indexing editFlagPositionList
-                        ' goes past its end.
+                        ' and destList(5), and 2 is returned. Qualifying sources beyond the
+                        ' collected slots are not moved.
                         Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
                             If IsEnableSendMode(source) Then
+                                If editFlagPositionIndex >= editFlagPositionCounter Then Exit For
                                 ' The slot object is not Nothing, so ConvertItem writes into it in
                                 ' place. Its EditFlag is replaced by the mapped source flag, so
                                 ' the slot no longer carries SendParam afterwards.
