@@ -37,9 +37,9 @@ Namespace V31toV70.UserAuth
             Dim arrIndex() As Integer = Nothing
             Dim intArrayCount As Integer = 0
             Dim intListCount As Integer = 0
-            ' Returns 0 without touching destList when intStartIndex is at or past its last index,
-            ' so a start on the final slot fills nothing.
-            If (intStartIndex < destList.Count - 1) Then
+            ' Returns 0 without touching destList when intStartIndex is past its last index,
+            ' so a start on the final slot can still fill it.
+            If (intStartIndex < destList.Count) Then
                 With destList
                     ' Slots flagged eNone or eDelete count as free; their positions are collected
                     ' in ascending order so source items fill them front to back.
@@ -62,6 +62,7 @@ Namespace V31toV70.UserAuth
                                 DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The slot object is overwritten in place, so destList keeps
                                     ' its count and order and only the contents change.
+                                    If (intListCount >= intArrayCount) Then Exit For
                                     ConvertItem(oSource, .Item(arrIndex(intListCount)), oAppOption)
                                     intListCount += 1
                             End Select
