@@ -235,7 +235,7 @@ Namespace V322toV70.Address
 			Dim _intIndexCount As Integer = 0
 			Dim _intcount As Integer = 0
 
-			If intStartIndex < destList.Count - 1 Then
+			If intStartIndex <= destList.Count - 1 Then
 				' 2.1 移し変え先より、分岐処理：移し変えモード・編集フラグの確認
 				For _intTypeIndex = intStartIndex To destList.Count - 1
 
@@ -254,8 +254,8 @@ Namespace V322toV70.Address
 				If _intIndexCount > 0 Then
 					' Source entries are taken in order, each into the next free slot, but only if
 					' flagged NONE, DELETE_ADD or MODIFY and sendable. If there are more such
-					' entries than free slots, indexing _intIndexList throws
-					' IndexOutOfRangeException, so the count must stay within the free slots.
+					' entries than free slots, the remaining entries are not moved, so the
+					' count stays within the free slots.
 					For Each _sendAddress As DataObjectV322.Device.Address.CAbbr In sourceList
 						Select Case _sendAddress.EditFlag
 
@@ -265,6 +265,9 @@ Namespace V322toV70.Address
 
 								' 2.2 データタイプの判別処理
 								If (IsEnableSendMode(_sendAddress) = True) Then
+									If _intcount >= _intIndexCount Then
+										Exit For
+									End If
 									' 2.3 移し変え処理
 									ConvertItem(_sendAddress, destList(_intIndexList(_intcount)))
 									' This counter is both the position in the free slot list and
@@ -281,7 +284,7 @@ Namespace V322toV70.Address
 
 			' Example: with free slots at 4 and 7 and two eligible source entries, the first goes
 			' to slot 4, the second to slot 7, and 2 is returned. Returns 0 when no slot is free
-			' or intStartIndex is not below destList.Count - 1.
+			' or intStartIndex is past the last index of destList.
 			Return _intcount
 		End Function
 		#End Region
