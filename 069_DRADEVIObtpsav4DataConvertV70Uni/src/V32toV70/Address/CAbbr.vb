@@ -37,9 +37,9 @@ Namespace V32toV70.Address
             Dim intMoveIndex() As Integer = Nothing
             Dim intMoveIndexCount As Integer = 0
             Dim intMovedItemNumber As Integer = 0
-            ' Slots are scanned only when intStartIndex is below Count - 1. With 5 items, a start
-            ' of 3 scans slots 3 and 4, while a start of 4 or more scans nothing and returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            ' Slots are scanned only when intStartIndex is below Count. With 5 items, a start
+            ' of 4 scans slot 4, while a start of 5 or more scans nothing and returns 0.
+            If intStartIndex < destList.Count Then
                 For intIndex As Integer = intStartIndex To destList.Count - 1
                     ' Only slots flagged Add or Modified are collected as targets; every other
                     ' slot is left untouched.
@@ -64,8 +64,9 @@ Namespace V32toV70.Address
                                 ' they consume no slot.
                                 If IsEnableSendMode(item) = True Then
                                     ' Each eligible item overwrites the next target slot in order,
-                                    ' including its EditFlag, so the number of eligible source
-                                    ' items must not exceed the number of collected slots.
+                                    ' including its EditFlag. Eligible items beyond the collected
+                                    ' slots are not moved.
+                                    If intMovedItemNumber >= intMoveIndexCount Then Exit For
                                     ConvertItem(item, destList(intMoveIndex(intMovedItemNumber)))
                                     intMovedItemNumber += 1
                                 End If
