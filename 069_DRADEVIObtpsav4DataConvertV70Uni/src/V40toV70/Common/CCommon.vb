@@ -42,6 +42,10 @@ Public Class CCommon
         ' give False.
         If strParam = "" Then
             Return False
+        ElseIf strParam.ToUpperInvariant() = "ON" Then
+            Return True
+        ElseIf strParam.ToUpperInvariant() = "OFF" Then
+            Return False
         Else
             ' CBool accepts True or False in any case, and numeric text, where nonzero is True.
             ' Any other text throws InvalidCastException.
