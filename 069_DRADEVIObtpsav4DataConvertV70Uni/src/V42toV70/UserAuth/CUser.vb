@@ -39,7 +39,7 @@ Namespace V42toV70.UserAuth
 
             With destList
                 '検索開始位置の指定方法が異なる
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     '追加対象の要素を抽出する
                     For index = intStartIndex To .Count - 1 Step 1
                         Select Case .Item(index).EditFlag
@@ -56,9 +56,8 @@ Namespace V42toV70.UserAuth
                         '旧から新へ変換を行う
                         If count > 0 Then
                             ' The nth qualifying V42 item goes into the nth recorded slot. V42
-                            ' items with any other EditFlag are skipped and use no slot. More
-                            ' qualifying V42 items than slots raises IndexOutOfRangeException, so
-                            ' callers must supply at least as many slots.
+                            ' items with any other EditFlag are skipped and use no slot.
+                            ' Qualifying V42 items beyond the slots are not written.
                             For Each sourceItem As DataObjectV42.Device.UserAuth.CUserInfo In sourceList
                                 Select Case sourceItem.EditFlag
                                     Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -67,6 +66,7 @@ Namespace V42toV70.UserAuth
                                         ' The existing V70 object is passed in, so it is updated
                                         ' in place, but its AuthUserSetting is still replaced by a
                                         ' new one.
+                                        If cnt >= count Then Exit For
                                         Call ConvertItem(sourceItem, .Item(destAddList(cnt)), oAppOption)
                                         cnt += 1
                                     Case Else
