@@ -60,9 +60,9 @@ Namespace V50toV30
 
             Catch ex As System.Exception
                 'Error countermeasure for unknown device
+                Throw
             End Try
-            ' Reached only after a caught exception. The object may be partly filled, for example
-            ' with AuthSetting set but no UserCollection.
+            ' Not reached: a caught exception is rethrown so the caller sees the failed conversion.
             Return DeviceDataTmp
 
         End Function
