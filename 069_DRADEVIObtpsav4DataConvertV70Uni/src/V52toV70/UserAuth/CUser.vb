@@ -37,10 +37,10 @@ Namespace V52toV70.UserAuth
             Dim myCount As Integer = 0 'Insertするアイテム数を格納する
 
             With destList
-                ' Nothing is written unless intStartIndex is below .Count - 1. For example, with 5
+                ' Nothing is written unless intStartIndex is below .Count. For example, with 5
                 ' entries, a start index of 3 scans indices 3 and 4, while a start index of 4
-                ' writes nothing and returns 0.
-                If (intStartIndex < .Count - 1) Then    '統一
+                ' scans index 4 only.
+                If (intStartIndex < .Count) Then    '統一
                     For targetIndex = intStartIndex To .Count - 1
                         ' Only entries flagged eModified or eNone become write slots. Entries with
                         ' any other flag keep their data.
@@ -59,10 +59,11 @@ Namespace V52toV70.UserAuth
                         '編集の反映(既存レコード)
                         For Each sourceItem As V4Before.CUserInfo In sourceList
                             ' Deleted source users take no slot. Each remaining source user fills
-                            ' the next slot in order, so these users must not outnumber the slots
-                            ' collected above, or arryTargetIndex is read past its end.
+                            ' the next slot in order; users beyond the slots collected above are
+                            ' not written.
                             Select Case sourceItem.EditFlag
                                 Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
+                                    If DestIndex >= myCount Then Exit For
                                     ConvertItem(sourceItem, .Item(arryTargetIndex(DestIndex)), oAppOption, IsMonochrome)
                                     DestIndex += 1
                                 Case Else
