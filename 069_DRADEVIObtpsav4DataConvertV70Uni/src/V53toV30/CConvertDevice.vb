@@ -28,8 +28,8 @@ Namespace V53toV30
         ''' </summary>
         Public Shared Function DataDataToV30(ByVal _DeviceData As v4.DataObjectV53.Device.CDeviceData, ByVal _AppOption As CAppOption) As v3.DataObjectV30.Device.CDeviceData
 
-            ' Created before the Try, so a partly filled result can still be returned if a later
-            ' step throws.
+            ' Created before the Try and filled step by step. If a later step throws, the
+            ' exception is passed on to the caller.
             Dim _ret As New v3.DataObjectV30.Device.CDeviceData
 
             Try
@@ -83,11 +83,11 @@ Namespace V53toV30
                 Return _ret
 
             Catch ex As Exception
+                Throw
 
             End Try
 
-            ' Reached only after an exception is caught. Steps after the failing one are left
-            ' unset.
+            ' Not reached in practice: a caught exception is passed on to the caller.
             Return _ret
 
         End Function
