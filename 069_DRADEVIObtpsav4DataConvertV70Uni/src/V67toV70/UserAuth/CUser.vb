@@ -43,9 +43,9 @@ Namespace V67toV70.UserAuth
             'Ponit 61000.5  V50=>V53
             Dim counter As Integer = 0
             Dim i As Integer = 0
-            ' When intStartIndex is the last index of destList or beyond, nothing is scanned and 0
+            ' When intStartIndex is beyond the last index of destList, nothing is scanned and 0
             ' is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ''ŸZ‘’Î‰‚Ìƒf[ƒ^‚ðƒ„‚·‚©‚ðŽæ“¾
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
@@ -65,11 +65,11 @@ Namespace V67toV70.UserAuth
                     For Each item As CUserv67 In sourceList
                         Select Case item.EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
-                                ' The nth qualifying source entry goes into the nth flagged slot.
-                                ' Each call needs at least as many flagged slots as qualifying
-                                ' source entries, or ConvIndex(index) runs past its end. Example:
+                                ' The nth qualifying source entry goes into the nth flagged slot;
+                                ' entries beyond the flagged slots are not written. Example:
                                 ' slots found at 3 and 7 take the first and second qualifying
                                 ' users.
+                                If index >= counter Then Exit For
                                 ConvertItem(item, destList(ConvIndex(index)), oAppOption, IsMonochrome)
                                 index += 1
 
