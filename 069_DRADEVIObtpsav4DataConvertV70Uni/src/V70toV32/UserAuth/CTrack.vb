@@ -22,8 +22,8 @@ Public Class CTrack
         Dim arrIndex() As Integer = Nothing
         Dim arrCount As Integer = 0
         Dim cnt As Integer = 0
-        ' When the start index is not below Count - 1, nothing is filled and 0 is returned.
-        If intStartIndex < destList.Count - 1 Then
+        ' When the start index is not below Count, nothing is filled and 0 is returned.
+        If intStartIndex < destList.Count Then
             For i As Integer = intStartIndex To destList.Count - 1
                 ' Collect, in order, the indexes of the slots flagged Add or Edit; only these
                 ' slots get filled.
@@ -37,7 +37,8 @@ Public Class CTrack
             If arrCount > 0 Then
                 ' Source items flagged Add, Edit or NONE are paired in order with the collected
                 ' slots. The first such item fills the first slot, the second fills the next, and
-                ' so on. Items with any other flag are skipped and use no slot.
+                ' so on. Items with any other flag are skipped and use no slot, and items beyond
+                ' the slots are not filled in.
                 For Each item In sourceList
                     Select Case item.EditFlag
                         Case v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -46,6 +47,7 @@ Public Class CTrack
 
                             ' The slot object is filled in place, so the returned reference is not
                             ' needed.
+                            If cnt >= arrCount Then Exit For
                             ConvertItem(item, destList(arrIndex(cnt)))
                             cnt += 1
                     End Select
