@@ -33,9 +33,9 @@ Namespace V70toV322.UserAuth
 
             Dim i As Integer
             With destList
-                ' Nothing is moved unless intStartIndex is before the last index. With a Count of
-                ' 5, a start of 3 scans indexes 3 and 4, while a start of 4 returns 0.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is moved unless intStartIndex is at most the last index. With a Count of
+                ' 5, a start of 3 scans indexes 3 and 4, while a start of 5 returns 0.
+                If intStartIndex <= (.Count - 1) Then
                     'ADD,UPD,TMPのデータを取得する
                     For i = intStartIndex To .Count - 1
                         ' Only UPD and TMP entries in the V322 list become targets. An ADD entry
@@ -66,6 +66,7 @@ Namespace V70toV322.UserAuth
                                     ' This value is both the next target slot and the count
                                     ' returned to the caller.
                                     intMoveCount = intMoveCount + 1
+                                    If intMoveCount >= intTargetCount Then Exit For
                             End Select
                         Next
                     End If
