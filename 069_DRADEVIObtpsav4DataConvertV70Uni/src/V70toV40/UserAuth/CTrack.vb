@@ -22,14 +22,14 @@ Namespace V70toV40.UserAuth
         ''' Overwrites existing records in place. Destination entries from intStartIndex onward
         ''' flagged ADDED or MODIFIED become target slots. Source items flagged NONE, ADDED or
         ''' MODIFIED fill those slots in order, and the number written is returned. Source items
-        ''' with other flags use no slot. If intStartIndex is not below Count - 1, nothing is
+        ''' with other flags use no slot. If intStartIndex is not below Count, nothing is
         ''' written and 0 is returned.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As DataObjectV70.Device.UserAuth.CTrackInfoCollection, ByRef destList As DataObjectV40.Device.UserAuth.CTrackInfoCollection, ByVal intStartIndex As Integer) As Integer
             Dim array As Integer() = Nothing
             Dim arrayCount As Integer = 0
             Dim execCount As Integer = 0
-            If intStartIndex < (destList.Count - 1) Then
+            If intStartIndex <= (destList.Count - 1) Then
                 For i As Integer = intStartIndex To (destList.Count - 1)
                     Dim t = destList(i)
                     Select Case t.EditFlag
@@ -50,6 +50,7 @@ Namespace V70toV40.UserAuth
                             Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If execCount >= arrayCount Then Exit For
                                 ' ConvertItem changes the destination object itself, so the
                                 ' returned reference is not needed.
                                 ConvertItem(track, destList(array(execCount)))
