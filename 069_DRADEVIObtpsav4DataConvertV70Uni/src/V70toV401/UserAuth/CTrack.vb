@@ -42,8 +42,8 @@ Namespace V70toV401.UserAuth
             Dim i As Integer
 
             With destList
-                '開始位置が終点位置よりも小さいか？（終点位置と同じならbreakされる）
-                If intStartIndex < .Count - 1 Then
+                '開始位置が終点位置以下か？（終点位置より後ならbreakされる）
+                If intStartIndex <= .Count - 1 Then
                     '◆1.データコピー
                     For i = intStartIndex To .Count - 1
                         ' Only destination items flagged NONE or UPD are collected as slots to
@@ -60,6 +60,7 @@ Namespace V70toV401.UserAuth
 
                     If copyCount > 0 Then
                         For Each item As CTrackInfo70 In sourceList
+                            If destCount >= copyCount Then Exit For
                             '変換前objの編集ステータスで判別
                             Select Case item.EditFlag
                                 ' Qualifying source items fill the collected slots in order. For
