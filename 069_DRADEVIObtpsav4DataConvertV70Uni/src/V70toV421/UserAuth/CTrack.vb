@@ -27,9 +27,9 @@ Namespace V70toV421.UserAuth
 
             ' 追加、変更、削除されたIndexを配列に設定
             With destList
-                ' Runs only when intStartIndex is below the last index, so a start at the last
+                ' Runs only when intStartIndex is within the list, so a start past the last
                 ' entry converts nothing.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     For intLoop As Integer = intStartIndex To .Count - 1
 
                         ' Only Add and Update destination entries get a slot; other flags are
@@ -51,7 +51,8 @@ Namespace V70toV421.UserAuth
                             Select Case dtoV70.EditFlag
                                 Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' Source entries with any other flag are skipped and use no
-                                    ' slot.
+                                    ' slot; entries beyond the marked slots are not written.
+                                    If intLoopCount >= j Then Exit For
                                     ConvertItem(dtoV70, .Item(intEditTrackArray(intLoopCount)))
                                     intLoopCount += 1
                             End Select
