@@ -98,9 +98,9 @@ Namespace V70toV421.UserAuth
 			Dim intCount As Integer = 0
 			Dim intListCount As Integer = 0
 
-			' When intStartIndex is the last index of destList or beyond, nothing is converted and
+			' When intStartIndex is beyond the last index of destList, nothing is converted and
 			' 0 is returned.
-			If intStartIndex < destList.Count - 1 Then
+			If intStartIndex <= destList.Count - 1 Then
 				Dim intIndex As Integer
 				'開始Indexから有効データをアレイに登録する
 				For intIndex = intStartIndex To destList.Count - 1
@@ -118,10 +118,11 @@ Namespace V70toV421.UserAuth
 					' Matching source items are paired in order with the collected slots. For
 					' example, with start 2 and destination flags Modify, Add, LevelModify, Modify
 					' at indexes 2 to 5, aryList is {2, 4, 5}, so the first three matching sources
-					' overwrite indexes 2, 4 and 5.
+					' overwrite indexes 2, 4 and 5, and any further matching sources are not written.
 					For Each sourceItem In sourceList
 						Select Case sourceItem.EditFlag
 							Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
+								If intListCount >= intCount Then Exit For
 								CUser.ConvertItem(sourceItem, destList(aryList(intListCount)), oAppOption)
 								intListCount += 1
 						End Select
