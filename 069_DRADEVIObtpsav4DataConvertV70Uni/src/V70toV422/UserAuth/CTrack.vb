@@ -39,10 +39,10 @@ Namespace V70toV422.UserAuth
             Dim i As Integer
             With destList
 
-                ' Slots are only looked for when the start index is before the last element. With
-                ' 5 items, a start of 3 scans items 3 and 4, but a start of 4 or more does nothing
+                ' Slots are only looked for when the start index is at most the last element. With
+                ' 5 items, a start of 3 scans items 3 and 4, but a start of 5 or more does nothing
                 ' and returns 0.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
 
 
                     '•دٹ·‘خڈغٹOƒAƒCƒeƒ€‚ـ‚إ‚µ‚©ˆع“®‚µ‚هچç‚°‚¢
@@ -70,6 +70,7 @@ Namespace V70toV422.UserAuth
                         For Each item In sourceList
                             Select Case item.EditFlag
                                 Case Global.DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered, Global.DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified, Global.DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                    If moveCount >= copyNum Then Exit For
                                     ConvertItem(item, .Item(copyFromIndexList(moveCount)))
                                     moveCount += 1
                             End Select
