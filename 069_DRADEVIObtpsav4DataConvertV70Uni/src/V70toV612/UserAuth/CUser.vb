@@ -35,15 +35,15 @@ Namespace V70toV612.UserAuth
 
             ' + check start index
             ' + and Count of destList
-            ' have 2 or more item moved
+            ' have 1 or more item moved
             ' we will perform convert function.
             Dim arrFlgEditIndex() As Integer = Nothing
             Dim iFlgEditCount As Integer = 0
             Dim iEditIndex As Integer = 0
 
             With destList
-                ' If the start index is Count - 1 or higher, nothing is scanned and 0 is returned.
-                If (intStartIndex < .Count - 1) Then
+                ' If the start index is Count or higher, nothing is scanned and 0 is returned.
+                If (intStartIndex <= .Count - 1) Then
                     ' Get Edit flag item
                     For n As Integer = intStartIndex To .Count - 1
                         Select Case .Item(n).EditFlag
@@ -66,6 +66,7 @@ Namespace V70toV612.UserAuth
                                     ' None is written into the nth flagged destination entry.
                                     ' Source items with any other flag are skipped and use up no
                                     ' destination entry.
+                                    If (iEditIndex >= iFlgEditCount) Then Exit For
                                     ConvertItem(item, .Item(arrFlgEditIndex(iEditIndex)), oAppOption)
                                     iEditIndex += 1
                             End Select
