@@ -21,13 +21,14 @@ Public Class CIme32
     ''' 保存操作用
     ''' </summary>
     Public Function GetFurigana(ByVal handle As IntPtr, ByVal AText As String) As String
+        Dim context As IntPtr = IntPtr.Zero
         Try
             Dim data As [Byte]()
             Dim memData As IntPtr
             Dim dwSize As Integer
             Dim resultSTR As [String]
             ' ウィンドウのコンテキストの取得
-            Dim context As IntPtr = CIme32.ImmGetContext(handle)
+            context = CIme32.ImmGetContext(handle)
             ' キーボードレイアウトの取得
             Dim layout As IntPtr = CIme32.GetKeyboardLayout(0)
             Dim data1 As New CANDIDATELIST()
@@ -57,11 +58,14 @@ Public Class CIme32
             Dim separator As Char() = CType(vbNullChar & New [String]("　".ToCharArray()), Char())
             Dim fStrs As String() = resultSTR.Split(separator)
             ' 文字列を返す
-            CIme32.ImmReleaseContext(handle, context)
             Return fStrs(0)
         Catch ex As Exception
             ' Any failure in the lookup returns Nothing instead of raising.
             Return Nothing
+        Finally
+            If context <> IntPtr.Zero Then
+                CIme32.ImmReleaseContext(handle, context)
+            End If
         End Try
     End Function
 
