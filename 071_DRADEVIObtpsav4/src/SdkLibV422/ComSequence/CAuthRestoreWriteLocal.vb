@@ -54,6 +54,8 @@ Namespace SdkLibV422.ComSequence
             RaiseEvent NextProgress(10)
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Exit Sub
             End If
 
             ' Both copies are taken before WriteDeviceInfo overwrites
