@@ -260,11 +260,13 @@ Public Class CAuthRestoreWriteSequence
 
         If (Me.GetDeviceInfo_SupportFunction() = False) Then
             Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+            Logout()
+            myLogger.Close()
             Return False
         End If
 
-        ' An exception inside this Try is swallowed; after the Finally the function ends without
-        ' Return and so yields False, with LastError holding whatever value it had.
+        ' An exception inside this Try is recorded as SET_AUTHSETTING; after the Finally the
+        ' function ends without Return and so yields False.
         Try
 
             'デバイスロック
@@ -283,21 +285,22 @@ Public Class CAuthRestoreWriteSequence
                     ' PauseProgress brackets each dialog so progress is held while the user
                     ' answers. A full audit log stops the restore; a near-full one asks whether to
                     ' go on.
-                    RaiseEvent PauseProgress(True)
-                    CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
                     RaiseEvent PauseProgress(False)
+                    CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
+                    RaiseEvent PauseProgress(True)
                     '機械SDK : エラーログがいっぱいなのでできません
+                    Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 ElseIf auditLogStatus = EAuditLogStatus.NearFull Then
                     Dim dlg As New CMessageBox
-                    RaiseEvent PauseProgress(True)
+                    RaiseEvent PauseProgress(False)
                     If CMessageBox.ShowYesNoWarning(Me.m_Parent, "WARNING_LOG_NEARFULL") = System.Windows.Forms.DialogResult.No Then
                         '機械SDK : エラーログが一杯に近いですが処理を続行しますか？
-                        RaiseEvent PauseProgress(False)
+                        RaiseEvent PauseProgress(True)
                         LastError = ESDKLIBERROR.USER_CANCEL
                         Return False
                     End If
-                    RaiseEvent PauseProgress(False)
+                    RaiseEvent PauseProgress(True)
                 End If
             End If
 
@@ -491,9 +494,9 @@ Public Class CAuthRestoreWriteSequence
                 End If
 
 
-                ' User authentication data is written only when the method in DeviceDataB02 is not
-                ' "None".
-                If Not m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod.Equals("None") Then
+                ' User authentication data is written only when the caller allowed it in the
+                ' constructor and the method in DeviceDataB02 is not "None".
+                If m_CanRestoreUserAuthData AndAlso Not m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod.Equals("None") Then
                     success = WriteUserAuthData(m_targetDevice.DeviceData.Authentication.UserCollection)
                     If (success = False) Then
                         Me.LastError = ESDKLIBERROR.SET_USERAUTH_DATA
@@ -585,13 +588,13 @@ Public Class CAuthRestoreWriteSequence
             Return True
 
         Catch exp As Exception
+            Me.LastError = ESDKLIBERROR.SET_AUTHSETTING
         Finally
 
             Try
                 ' The Finally block runs for every exit from the Try, including the early Returns,
                 ' so the lock is released, the device logged out and the log closed. Failures at
-                ' connect, login or support-function reading return before the Try and skip this
-                ' clean-up.
+                ' connect or login return before the Try and skip this clean-up.
                 If LastError <> ESDKLIBERROR.NO_ERROR Then
                     ' backupPath is set only once the backup step was reached, so SuperRestoreInfo
                     ' is enabled only for failures from that point on.
