@@ -196,6 +196,8 @@ Namespace SdkLibV422.ComSequence
 
             If Me.m_targetDevice Is Nothing Then
                 Me.m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Exit Sub
             End If
 
             ' Works on a copy, so the caller's device is replaced only through Device.
@@ -290,9 +292,10 @@ Namespace SdkLibV422.ComSequence
 
                 If auditLogStatus = EAuditLogStatus.Full Then
                     Dim msgBox As CMessageBox = New CMessageBox()
-                    progressResume()
+                    progressSuspend()
                     CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
-
+                    progressResume()
+                    Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 End If
 
@@ -511,7 +514,7 @@ Namespace SdkLibV422.ComSequence
 
                 '操作制限情報を書き込む
                 If Not Me.WriteOperationLevelSetting() Then
-                    Me.LastError = ESDKLIBERROR.GET_OPTION
+                    Me.LastError = ESDKLIBERROR.SET_AUTHSETTING
                     Return False
                 End If
 
