@@ -49,6 +49,9 @@ Namespace SdkLibV422.ComSequence
             RaiseEvent NextProgress(10) ' 最初の閾値
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
+                RaiseEvent NextProgress(100)
+                RaiseEvent TakEnd()
+                Return
             End If
             ' m_targetDeviceと同じオブジェクトが来るはず
             m_ResultDevice = m_targetDevice.Copy()
@@ -118,13 +121,19 @@ Namespace SdkLibV422.ComSequence
             ' AuthSupportFunction取らないと先に進めない
             If Me.GetDeviceInfo_SupportFunction = False Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Try
+                    Me.Logout()
+                    myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                    myLogger.Close()
+                Catch ex As Exception
+                End Try
                 Return False
             End If
 
             ' Any exception inside this Try ends in the empty Catch below, and the function then
             ' returns False, the Boolean default. LastError keeps whatever value it had at that
-            ' point. Returns before this Try skip the Finally, so failures in Connect, Login or
-            ' GetDeviceInfo_SupportFunction never reach the logout or the log footer.
+            ' point. Returns before this Try skip the Finally, so failures in Connect or Login
+            ' never reach the logout or the log footer.
             Try
 
                 ' 排他していないと、共通データの取得（管理者パスワードが取得できない）ができず、
@@ -148,8 +157,10 @@ Namespace SdkLibV422.ComSequence
                 If AuditLogStatus = EAuditLogStatus.Full Then
                     ' ログフル→中止
                     Dim myMessageBox = New DRADEVIO.bt.psa.v4.SdkLibV422.Gui.Utility.CMessageBox
-                    progressResume()
+                    progressSuspend()
                     DRADEVIO.bt.psa.v4.SdkLibV422.Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    progressResume()
+                    LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 ElseIf AuditLogStatus = EAuditLogStatus.NearFull Then
                     ' ニアフル→処理続行確認（中止なら中止）
@@ -872,6 +883,9 @@ Namespace SdkLibV422.ComSequence
 
         Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
+                If m_Fault Is Nothing Then
+                    Return 0
+                End If
                 Return m_Fault.faultcode
             End Get
             Set(ByVal value As Integer)
