@@ -53,9 +53,11 @@ Namespace SdkLibV422.ComSequence
       ' Full progress is reported before TakEnd, so listeners see 100 before completion.
       RaiseEvent NextProgress(100)
 
-      ' Replaces any device assigned through Device before Execute, so Device afterwards returns
-      ' this new object.
-      m_targetDevice = New CDevice
+      ' Creates a new device only when none was assigned through Device before Execute, so an
+      ' assigned device is kept.
+      If m_targetDevice Is Nothing Then
+        m_targetDevice = New CDevice
+      End If
 
       RaiseEvent TakEnd()
     End Sub
