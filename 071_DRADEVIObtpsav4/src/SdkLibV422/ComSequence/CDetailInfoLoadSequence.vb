@@ -78,11 +78,13 @@ Namespace SdkLibV422.ComSequence
                         Me.progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
                         m_LastError = ESDKLIBERROR.USER_CANCEL
+                        frmAdminPasswordInputView.Dispose()
                         Exit Sub
                     End If
                     ' The form's copy, carrying the entered password, replaces the current
                     ' management info and is used for all later connects and logins.
                     m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
+                    frmAdminPasswordInputView.Dispose()
                     progressResume()
                 End If
 
@@ -173,6 +175,9 @@ Namespace SdkLibV422.ComSequence
                 m_LastError = ESDKLIBERROR.USER_CANCEL
 
             Catch ex As Exception
+                If Not m_ExecuteResult AndAlso m_LastError = ESDKLIBERROR.NO_ERROR Then
+                    m_LastError = ESDKLIBERROR.UNKNOWN
+                End If
             Finally
                 ' TaskEnd and the final 100 percent are raised on every exit, including cancel and
                 ' exceptions.
@@ -247,11 +252,13 @@ Namespace SdkLibV422.ComSequence
                         If myDialogResult = Windows.Forms.DialogResult.Cancel Then
                             progressResume()
                             LastError = ESDKLIBERROR.USER_CANCEL
+                            frmCommunicationSetting.Dispose()
                             Return False
                         Else
                             progressResume()
                         End If
                         m_DeviceManagementInfo = frmCommunicationSetting.DeviceManagementInfoData
+                        frmCommunicationSetting.Dispose()
 
                         If Not Me.Connect(m_DeviceManagementInfo) Then
                             LastError = ESDKLIBERROR.CONNECT
@@ -292,6 +299,8 @@ Namespace SdkLibV422.ComSequence
                         Else
                             progressResume()
                             LastError = ESDKLIBERROR.USER_CANCEL
+                            frmSSLWarning.Dispose()
+                            frmSSLWarning = Nothing
                             Return False
                         End If
 
@@ -310,6 +319,7 @@ Namespace SdkLibV422.ComSequence
                         frmSSLNone_Warning.GroupName = Me.m_DeviceManagementInfo.GroupName
                         frmSSLNone_Warning.ModelName = Me.m_DeviceManagementInfo.ModelName
                         Me.m_ParentForm.Invoke(New showMessageDelegate(AddressOf ShowSSLNone_WarningMessage))
+                        frmSSLNone_Warning.Dispose()
                         ' Only OK continues; any other result cancels.
                         If myDialogResult <> Windows.Forms.DialogResult.OK Then
                             'NG
@@ -346,9 +356,11 @@ Namespace SdkLibV422.ComSequence
                             If myDialogResult = Windows.Forms.DialogResult.Cancel Then
                                 progressResume()
                                 LastError = ESDKLIBERROR.USER_CANCEL
+                                frmAdminPasswordInputView.Dispose()
                                 Return False
                             End If
                             m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
+                            frmAdminPasswordInputView.Dispose()
                             progressResume()
                         End If
                     End If
@@ -632,11 +644,13 @@ Namespace SdkLibV422.ComSequence
                         If myDialogResult = Windows.Forms.DialogResult.Cancel Then
                             progressResume()
                             LastError = ESDKLIBERROR.USER_CANCEL
+                            frmCommunicationSetting.Dispose()
                             Return False
                         Else
                             progressResume()
                         End If
                         m_DeviceManagementInfo = frmCommunicationSetting.DeviceManagementInfoData
+                        frmCommunicationSetting.Dispose()
 
                         If Not Me.Connect(m_DeviceManagementInfo) Then
                             LastError = ESDKLIBERROR.CONNECT
@@ -669,9 +683,11 @@ Namespace SdkLibV422.ComSequence
                             If myDialogResult = Windows.Forms.DialogResult.Cancel Then
                                 progressResume()
                                 LastError = ESDKLIBERROR.USER_CANCEL
+                                frmAdminPasswordInputView.Dispose()
                                 Return False
                             End If
                             m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
+                            frmAdminPasswordInputView.Dispose()
 
                             progressResume()
 
@@ -683,7 +699,9 @@ Namespace SdkLibV422.ComSequence
                 If Me.AFTER_LOGIN_WAIT <> 0 Then Thread.Sleep(AFTER_LOGIN_WAIT)
                 Return True
             Catch ex As Exception
-
+                If m_LastError = ESDKLIBERROR.NO_ERROR Then
+                    m_LastError = ESDKLIBERROR.UNKNOWN
+                End If
             Finally
                 Try
 
