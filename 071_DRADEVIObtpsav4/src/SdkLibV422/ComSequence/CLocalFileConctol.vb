@@ -375,6 +375,9 @@ Namespace SdkLibV422.ComSequence
 		''' <remarks></remarks>
 		Public Shared Function ImportLocalFile(ByVal _FileName As String, ByVal cryptoKey As String) As DataObjectV422.CDevice
 			Dim oBackupData As BackupV422.CCommonBackupContainer = BackupV422.CBackupDataFactory.LoadFromFileWithCrypto(_FileName, cryptoKey)
+			If oBackupData Is Nothing OrElse oBackupData.MfpDataList Is Nothing OrElse oBackupData.MfpDataList.Count = 0 Then
+				Return Nothing
+			End If
 			' The device of the first MFP entry is returned as held by the container.
 			Return oBackupData.MfpDataList(0).IntegratedMfpData.Device
 		End Function
