@@ -41,7 +41,7 @@ Namespace SdkLibV422.ComSequence
 			Const DEFAULT_RETRY_INTERVAL As Integer = 1000
 
 			Dim ResMessage As String
-			Dim attachFile As String
+			Dim attachFile As String = Nothing
 			Dim certContent As String
 			Dim reqStr As String
 			Dim resStr As String
@@ -128,6 +128,14 @@ Namespace SdkLibV422.ComSequence
 				' Set in Finally so the caller gets the number of keys applied even after a NAK or
 				' an exception.
 				executedCount = executed
+				' A temp file left by an exception is removed here, and a failure to delete it
+				' is ignored.
+				Try
+					If attachFile IsNot Nothing AndAlso File.Exists(attachFile) Then
+						File.Delete(attachFile)
+					End If
+				Catch ex As Exception
+				End Try
 			End Try
 		End Function
 
