@@ -113,7 +113,7 @@ Namespace SdkLibV422.ComSequence
                     End If
                 Next
 
-                Return True
+                Return successCounter = targetCounter
             Catch ex As Exception
                 Return False
             Finally
@@ -566,7 +566,7 @@ Namespace SdkLibV422.ComSequence
                         log("RegistProgramKey", False, pg.Name)
                     End If
                 Next
-                Return True
+                Return successCounter = targetCounter
             Catch ex As Exception
                 Return False
             Finally
