@@ -293,10 +293,10 @@ Partial Public MustInherit Class CSdkSequence
 
             'Receive ResponseGetWeeklyTimerSetting
             If CMessageUtility.IsAck(responseXml, m_MessageNamespace) Then
-                log("GetWeeklyTimerSetting", True)
                 If Not CMessageUtility.SetWeeklyTimer(responseXml, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.WeeklyTimer) Then
                     Return False
                 End If
+                log("GetWeeklyTimerSetting", True)
             Else
                 '[START] Get Fault
                 m_Fault = CMessageUtility.GetFault(responseXml, m_MessageNamespace)
