@@ -630,17 +630,17 @@ Namespace SdkLibV422.ComSequence
                     If Not CMessageUtility.SetConsumableList(strRes, Me.m_MessageNamespace, Me.m_targetDevice.AdminDeviceInfo.ConsumableList) Then
                         Return False
                     End If
-                    log("GetStorageSetting", True)
+                    log("GetConsumableList", True)
                 Else
                     m_Fault = CMessageUtility.GetFault(strRes, m_MessageNamespace)
                     Me.GetOpenApiError()
-                    log("GetStorageSetting", False)
+                    log("GetConsumableList", False)
                     LastError = ESDKLIBERROR.GET_OPTION
                     Return False
                 End If
                 Return True
             Catch ex As Exception
-                log("GetStorageSetting", False)
+                log("GetConsumableList", False)
                 Return False
             End Try
 
