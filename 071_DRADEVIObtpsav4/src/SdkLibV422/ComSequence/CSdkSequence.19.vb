@@ -46,15 +46,15 @@ Namespace SdkLibV422.ComSequence
             Dim Successcount As Integer = 0
             Dim BioType As Integer
             Dim o As DataObjectV422.Device.UserAuth.CUserInfo
-            Dim BinaryFiles As String
+            Dim BinaryFiles As String = Nothing
             Dim CardType As String = ""
 
             Dim cardDataSize As Integer = 0
             Dim authDataType As String
             Dim dispMsg As String = CResourceUtility.GetResourceMessage("SetUserAuthDataMsg")
-            ' The total shown is the device's user count, not the size of the passed collection.
+            ' The total shown is the size of the passed collection.
             ' Skipped users also leave gaps in the numbering.
-            Dim maxCountStatus As String = "/" & m_targetDevice.DeviceData.Authentication.UserCollection.Count
+            Dim maxCountStatus As String = "/" & _UserInfoCollection.Count
 
             ' This element is sent in card requests too, so a card user that follows a biometric
             ' user carries the type found for that biometric user.
@@ -160,8 +160,8 @@ Namespace SdkLibV422.ComSequence
 
                         myLogger.log(BinaryFiles, "WriteUserAuthData_with_UserInfoCollection_AttachmentFile", "")
                         ' A failed deletion is ignored so that a leftover file cannot turn a user
-                        ' already written into a failure. If Request throws, this block is never
-                        ' reached and the file stays in the data folder.
+                        ' already written into a failure. If Request throws, the outer Catch
+                        ' deletes the file instead.
                         Try
                             '生成されたテンポラリファイルを削除
                             If System.IO.File.Exists(BinaryFiles) Then
@@ -198,6 +198,12 @@ Namespace SdkLibV422.ComSequence
                 ' missing or empty data.
                 Return True
             Catch ex As Exception
+                Try
+                    If BinaryFiles IsNot Nothing AndAlso System.IO.File.Exists(BinaryFiles) Then
+                        System.IO.File.Delete(BinaryFiles)
+                    End If
+                Catch
+                End Try
                 log("SetUserAuthData", False, "Exception")
                 Return False
             Finally
