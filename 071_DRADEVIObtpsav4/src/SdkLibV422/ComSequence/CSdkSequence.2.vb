@@ -538,8 +538,8 @@ Namespace SdkLibV422.ComSequence
                 ' already been written.
                 For Index = 0 To m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Count - 1
                     If Not m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Item(Index).Equals(m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Item(Index)) Then
-                        ' The progress text reuses the suffix built from the first list's count.
-                        RaiseEvent NowExcutingStatus(NowExcutingStatus & CStr(Index + 1) & NowExcutingStaticSuffix)
+                        ' The progress text uses the second list's own count as its total.
+                        RaiseEvent NowExcutingStatus(NowExcutingStatus & CStr(Index + 1) & "/" & m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Count)
                         Dim strTsi As String = CMessageUtility.GetTsi2SettingMessage(m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Item(Index), m_MessageNamespace)
                         Dim request As String = _
                         String.Format( _
@@ -599,11 +599,11 @@ Namespace SdkLibV422.ComSequence
                 Dim numMonthEnd As Integer = .WorkingDaySettingList.GetEndMonth
                 Dim numCurrentYear As Integer
                 Dim numCurrentMonth As Integer
-                ' Every year in the range is sent the months from the start month to the end
-                ' month. For example, a range of 2024/4 to 2024/6 sends three requests: 2024/4,
+                ' Every month from the start year and month to the end year and month is sent.
+                ' For example, a range of 2024/4 to 2024/6 sends three requests: 2024/4,
                 ' 2024/5 and 2024/6.
                 For numCurrentYear = numYearStart To numYearEnd
-                    For numCurrentMonth = numMonthStart To numMonthEnd
+                    For numCurrentMonth = If(numCurrentYear = numYearStart, numMonthStart, 1) To If(numCurrentYear = numYearEnd, numMonthEnd, 12)
                         message = CMessageUtility.GetWorkingDaySettingListMessage(m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.WorkingDaySetting.WorkingDaySettingList.GetMonthlySetting(numCurrentYear, numCurrentMonth), m_MessageNamespace)
                         Dim request As String = String.Format( _
                                 "<AppReqSetWorkingDaySetting>" & _
