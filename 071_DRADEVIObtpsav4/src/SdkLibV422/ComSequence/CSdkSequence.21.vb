@@ -159,6 +159,7 @@ Namespace SdkLibV422.ComSequence
             Dim strZipPath As String = m_DataFolder & "\Define\SymenexBkPh10Plugin\WSDL\wsdl_donaubk.zip"
             'Set destination path.
             CZipUtility.ExtractZip(strZipPath, m_DataFolder & "\Define\SymenexBkPh10Plugin\WSDL")
+            Return True
         End Function
         '#8267 Add End
 
