@@ -218,6 +218,7 @@ Namespace SdkLibV422.ComSequence
                 '31-2.3:応答データチェック
                 If CMessageUtility.IsAck(sResponse51, m_MessageNamespace) Then
                     Me.log("DeletePackageData", True, GetMessageResource("TrackSetting"))
+                    execCount = _TrackInfoCollection.Count
                 Else
                     ' The parsed fault stays in m_Fault for the caller after False is returned.
                     m_Fault = CMessageUtility.GetFault(sResponse51, m_MessageNamespace)
@@ -301,6 +302,7 @@ Namespace SdkLibV422.ComSequence
                 '31-2.3:応答データチェック
                 If CMessageUtility.IsAck(sResponse51, m_MessageNamespace) Then
                     Me.log("DeletePackageData", True, GetMessageResource("UserSetting"))
+                    execCount = _UserInfoCollection.Count
                 Else
                     m_Fault = CMessageUtility.GetFault(sResponse51, m_MessageNamespace)
                     GetOpenApiError()
