@@ -390,6 +390,7 @@ Namespace SdkLibV422.ComSequence
                                 Return False
                             End If
                         Catch ex As Exception
+                            log("Get_SMIME", False)
                         Finally
                             ' The Finally also runs when the non-ACK branch returns False, so the
                             ' temp file is removed on success, on failure and on exception.
@@ -451,6 +452,7 @@ Namespace SdkLibV422.ComSequence
                                 Return False
                             End If
                         Catch ex As Exception
+                            log("GetAbbrPhoto", False, CResourceUtility.GetResourceMessage("Photo"))
                         Finally
                             ' The temp file is removed on every path, including the early Return
                             ' False for a non-ACK reply.
@@ -512,6 +514,7 @@ Namespace SdkLibV422.ComSequence
                                 Return False
                             End If
                         Catch ex As Exception
+                            log("GetProgramKeySmime", False, programKey.KeyNo)
                         Finally
                             ' The temp file is removed on every path, including the early Return
                             ' False for a non-ACK reply.
