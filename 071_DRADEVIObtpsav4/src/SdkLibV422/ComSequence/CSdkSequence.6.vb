@@ -225,8 +225,8 @@ Namespace SdkLibV422.ComSequence
                     ' _AuthMethodType is never empty at this point, because the empty case already
                     ' returned above.
                     If _AuthMethodType.Equals("") = False Then
-                        ' An exception on one page is dropped without a log entry, and the loop
-                        ' goes on to the next offset. Users on that page are then not read.
+                        ' An exception on one page is logged and the method returns False. Users
+                        ' merged from earlier pages stay in UserCollection.
                         Try
 
                             ' This uses the same paging as the track counters: 100 users per
@@ -279,6 +279,8 @@ Namespace SdkLibV422.ComSequence
                                 Return False
                             End If
                         Catch ex As Exception
+                            Me.log("GetUserAuthData", False, i)
+                            Return False
                         Finally
 
                         End Try
@@ -373,6 +375,8 @@ Namespace SdkLibV422.ComSequence
                                     Return False
                                 End If
                             Catch ex As Exception
+                                Me.log("GetUserAuthData", False, i)
+                                Return False
                             Finally
 
                             End Try
