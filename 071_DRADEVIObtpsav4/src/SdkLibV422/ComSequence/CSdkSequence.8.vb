@@ -96,8 +96,9 @@ Namespace SdkLibV422.ComSequence
                 End If
 
             Catch ex As Exception
-                ' The exception is dropped here, so a False return cannot show whether the device
-                ' rejected the setting or the call never completed.
+                ' The exception is written to the XML log here, so a False return can be traced
+                ' to a call that never completed rather than a device rejection.
+                myLogger.XmlLog("WriteNetworkSetting_NetworkFax_Exception", ex.ToString())
                 Return False
             End Try
             ' This setter calls log() on no path; its outcome shows only in the return value and
@@ -742,7 +743,7 @@ Namespace SdkLibV422.ComSequence
 
                 ' 戻り値判定。
                 If CMessageUtility.IsAck(sResMsg, m_MessageNamespace) Then
-                    log("WriteNetworkWindowsNetwork", True)
+                    log("WriteNetworkWebDav", True)
                 Else
                     'エラー内容を取得
                     Try
@@ -750,12 +751,12 @@ Namespace SdkLibV422.ComSequence
                         GetOpenApiError()
                     Catch ex As Exception
                     End Try
-                    log("WriteNetworkWindowsNetwork", False)
+                    log("WriteNetworkWebDav", False)
                     Return False
                 End If
 
             Catch ex As Exception
-                log("WriteNetworkWindowsNetwork", False)
+                log("WriteNetworkWebDav", False)
                 Return False
             End Try
             Return True
