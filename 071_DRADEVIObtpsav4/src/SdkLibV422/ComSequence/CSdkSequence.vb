@@ -212,9 +212,9 @@ Namespace SdkLibV422.ComSequence
                 End If
 
                 ' An Ack that yields no lock key still counts as failure. m_Fault is not set on
-                ' this path, so the logged details are whatever an earlier call left there.
+                ' this path, so no fault details are logged.
                 If m_LockKey Is Nothing OrElse "".Equals(m_LockKey) Then
-                    log("EnterDeviceLock", False, m_Fault.detail.Result.ErrorDetails)
+                    log("EnterDeviceLock", False)
                     Return False
                 End If
 
