@@ -166,7 +166,7 @@ Namespace SdkLibV422.ComSequence
                     Dim bi As Device.Box.CBoxInfo = oUserBoxList(i)
                     If bi.ComInf.BoxAttribute.Attribute = "Private" Then
                         Dim SendMessage As String = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName><ServerIndex>1</ServerIndex><TrackID>1</TrackID></NewOwnerInfo><BoxInfo><BoxID>{3}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>",
-                        m_AuthKey, m_LockKey, bi.CreateInf.UserName, bi.BoxID)
+                        m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(bi.CreateInf.UserName), bi.BoxID)
                         myLogger.XmlLog("SuperRestoreSequence_ChangeBoxTypeToPrivate_In", SendMessage)
                         Dim ShowResponse As String = MyBase.m_Req.Request("AppReqChangeUserBoxOwner", delim, timeout, SendMessage)
                         myLogger.XmlLog("SuperRestoreSequence_ChangeBoxTypeToPrivate_Out", ShowResponse)
@@ -392,8 +392,10 @@ Namespace SdkLibV422.ComSequence
                 Else
                     If status = EAuditLogStatus.Full Then
                         Dim frmsmallMessageBox As Gui.Utility.CMessageBox = New Gui.Utility.CMessageBox()
-                        progressResume()
+                        progressSuspend()
                         Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                        progressResume()
+                        LastError = ESDKLIBERROR.UNKNOWN
                         m_result = False
                         Exit Sub
                     ElseIf status = EAuditLogStatus.NearFull Then
