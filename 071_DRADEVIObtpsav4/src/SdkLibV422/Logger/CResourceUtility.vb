@@ -446,7 +446,6 @@ Namespace SdkLibV422.Logger
             Else
                 seqId = sRootNamespace & "." & target.Name
             End If
-            seqId = sRootNamespace & "." & target.Name
             Dim strResourceCode As String = GetResource(seqId)
 
             Return strResourceCode
