@@ -59,6 +59,7 @@ Namespace SdkLibV422.PublicInterface
             System.Windows.Forms.Application.DoEvents()
             ' 処理を継続するための進捗状況表示フォームを呼び出しシーケンスは待機
             fProgress.ShowDialog(m_ParentForm)
+            fProgress.Dispose()
 
         End Sub
 
