@@ -60,7 +60,7 @@ Namespace SdkLibV422.PublicInterface
         ''' <remarks></remarks>
         Public Sub Execute()
             ' 進捗状況表示フォーム作成
-            Dim fProgress As New FCommonProgress()
+            Using fProgress As New FCommonProgress()
             ' 実行モジュールを設定
             fProgress.ComExecutable = m_ComExecutable
             ' Lets queued messages run before the modal dialog blocks. The owner is m_ParentForm,
@@ -68,6 +68,7 @@ Namespace SdkLibV422.PublicInterface
             System.Windows.Forms.Application.DoEvents()
             ' 処理を継続するための進捗状況表示フォームを呼び出しシーケンスは待機
             fProgress.ShowDialog(m_ParentForm)
+            End Using
 
         End Sub
 
