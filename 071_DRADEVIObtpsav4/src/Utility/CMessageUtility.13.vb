@@ -274,7 +274,10 @@ Namespace Utility
 
                 ' None clears only CardAuthSetting and CardIDm clears both settings. Every other
                 ' listed type clears only BiometricAuthSetting. Values not listed here keep both.
-                Select Case TmpAuthDeviceSetting.AuthDataType
+                ' The type is read once here: it is worked out from CardAuthSetting, which may be
+                ' cleared below.
+                Dim TmpAuthDataType As DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = TmpAuthDeviceSetting.AuthDataType
+                Select Case TmpAuthDataType
                     Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                         TmpAuthDeviceSetting.CardAuthSetting = Nothing
                     Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
@@ -302,7 +305,8 @@ Namespace Utility
 
 
                 ' An empty CardType2 is set to Nothing, the same as a missing one.
-                If TmpAuthDeviceSetting.AuthDataType <> DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None Then
+                If TmpAuthDataType <> DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None _
+                    AndAlso Not TmpAuthDeviceSetting.CardAuthSetting Is Nothing Then
                     If TmpAuthDeviceSetting.CardAuthSetting.CardType2 Is Nothing OrElse TmpAuthDeviceSetting.CardAuthSetting.CardType2.Length = 0 Then
                         TmpAuthDeviceSetting.CardAuthSetting.CardType2 = Nothing
                     End If
@@ -310,7 +314,7 @@ Namespace Utility
 
                 Dim strXml As String = CXmlSerializeUtility.GetSerializedXml(TmpAuthDeviceSetting, GetType(DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting), MessageNamespace)
 
-                If (TmpAuthDeviceSetting.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc) Then
+                If (TmpAuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc) Then
                     Dim DiscriminationCodeList_Count As Integer = 0
                     If Not TmpAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting Is Nothing _
                         AndAlso Not TmpAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting.Ssfc Is Nothing _
