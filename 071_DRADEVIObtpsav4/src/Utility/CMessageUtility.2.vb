@@ -42,13 +42,12 @@ Partial Public Class CMessageUtility
 
                 Dim xmlNodeTCList As XmlNodeList = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter")
 
-                ' Cnt counts every TrackCounter in document order and serves as an index into node
-                ' lists built from the whole document. The leading // in the TrackID query
+                ' Cnt counts every TrackCounter in document order and serves as an index into a node
+                ' list built from the whole document. The leading // in the TrackID query
                 ' searches from the document root, not from xmlTC, so Item(Cnt) pairs this counter
-                ' with the Cnt-th TrackID. The same index picks the Cnt-th TotalCounterList,
-                ' CopyCounterList, PrintCounterList and ScanFaxCounterList below. For example,
-                ' with three TrackCounter elements, the second one reads TrackID item 1 and list
-                ' item 1 of each kind.
+                ' with the Cnt-th TrackID. The TotalCounterList, CopyCounterList, PrintCounterList
+                ' and ScanFaxCounterList below are read from xmlTC itself. For example, with three
+                ' TrackCounter elements, the second one reads TrackID item 1.
                 For Each xmlTC As XmlNode In xmlNodeTCList
                     '１対１で取得する
                     Dim TrackIDStr As String = xmlTC.SelectNodes("//TrackCounter/TrackID/text()", nsmgr).Item(Cnt).Value
@@ -63,16 +62,16 @@ Partial Public Class CMessageUtility
                     If isHashtable = True Then
                         intTrackID = htTrackList.Item(TrackIDStr)
                         Dim objTC As DRADEVIO.bt.psa.v4.DataObjectV422.Device.UserAuth.Parameter.CTrackCounter = trackLst(intTrackID).TrackCounter
-                        ' This existence test covers the whole document. If any TrackCounter has a
+                        ' This existence test covers only this TrackCounter. If it has a
                         ' TotalCounterList, this counter's list is cleared and rebuilt. Otherwise
                         ' its previous list is left as it was. The Copy, Print and ScanFax lists
                         ' below follow the same rule.
-                        xmlTCList = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterList")
+                        xmlTCList = xmlTC.SelectSingleNode("TotalCounterList")
                         If Not xmlTCList Is Nothing Then
                             objTC.TotalCounterList = Nothing
                             objTC.TotalCounterList = New DRADEVIO.bt.psa.v4.DataObjectV422.Device.UserAuth.Parameter.CTypeCounterCollection
 
-                            Dim xmlTCListtmp As XmlNode = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/TotalCounterList").Item(Cnt) '1
+                            Dim xmlTCListtmp As XmlNode = xmlTCList '1
                             'ヘッダーがなくてもあるものを順番に追加する
 
 
@@ -96,12 +95,12 @@ Partial Public Class CMessageUtility
                             Next
                         End If
 
-                        xmlTCList = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/CopyCounterList")
+                        xmlTCList = xmlTC.SelectSingleNode("CopyCounterList")
                         If Not xmlTCList Is Nothing Then
                             objTC.CopyCounterList = Nothing
                             objTC.CopyCounterList = New DRADEVIO.bt.psa.v4.DataObjectV422.Device.UserAuth.Parameter.CTypeCounterCollection
 
-                            Dim xmlTCListtmp As XmlNode = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/CopyCounterList").Item(Cnt) '1
+                            Dim xmlTCListtmp As XmlNode = xmlTCList '1
                             'ヘッダーがなくてもあるものを順番に追加する
 
                             Dim objTypeCntTmp As DRADEVIO.bt.psa.v4.DataObjectV422.Device.UserAuth.Parameter.CTypeCounter
@@ -121,12 +120,12 @@ Partial Public Class CMessageUtility
                             Next
                         End If
 
-                        xmlTCList = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/PrintCounterList")
+                        xmlTCList = xmlTC.SelectSingleNode("PrintCounterList")
                         If Not xmlTCList Is Nothing Then
                             objTC.PrintCounterList = Nothing
                             objTC.PrintCounterList = New DRADEVIO.bt.psa.v4.DataObjectV422.Device.UserAuth.Parameter.CTypeCounterCollection
 
-                            Dim xmlTCListtmp As XmlNode = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/PrintCounterList").Item(Cnt) '1
+                            Dim xmlTCListtmp As XmlNode = xmlTCList '1
                             'ヘッダーがなくてもあるものを順番に追加する
 
                             Dim objTypeCntTmp As DRADEVIO.bt.psa.v4.DataObjectV422.Device.UserAuth.Parameter.CTypeCounter
@@ -146,12 +145,12 @@ Partial Public Class CMessageUtility
                             Next
                         End If
 
-                        xmlTCList = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/ScanFaxCounterList")
+                        xmlTCList = xmlTC.SelectSingleNode("ScanFaxCounterList")
                         If Not xmlTCList Is Nothing Then
                             objTC.ScanFaxCounterList = Nothing
                             objTC.ScanFaxCounterList = New DRADEVIO.bt.psa.v4.DataObjectV422.Device.UserAuth.Parameter.CTypeCounterCollection
 
-                            Dim xmlTCListtmp As XmlNode = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/ScanFaxCounterList").Item(Cnt) '1
+                            Dim xmlTCListtmp As XmlNode = xmlTCList '1
                             'ヘッダーがなくてもあるものを順番に追加する
 
                             Dim objTypeCntTmp As DRADEVIO.bt.psa.v4.DataObjectV422.Device.UserAuth.Parameter.CTypeCounter
