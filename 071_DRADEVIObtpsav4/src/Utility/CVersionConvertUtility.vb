@@ -609,11 +609,12 @@ Public Class CVersionConvertUtility
     Public Shared Sub UpdateAuthDeviceSetting(ByVal oCanCard As DataObjectV422.Device.AdminSetting.DetailInfo.Parameter.CEnableCardType, ByVal targetAuth As DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting, ByVal sourceAuth As DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting, ByVal oapVersion As OpenAPISDK.BaseLayer.DataModels.ExVersion)
 
         ' With no device authentication on the target, both card and biometric settings are
-        ' emptied. The source's DeviceAuthMethod is not changed on this path.
+        ' emptied. The source's DeviceAuthMethod becomes "None" as well on this path.
         If targetAuth.DeviceAuthMethod.Equals("None") Then
             'change card setting
             sourceAuth.CardAuthSetting = New DataObjectV422.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
             sourceAuth.BiometricAuthSetting = New DataObjectV422.Device.AdminSetting.Permanent.Parameter.CBiometricAuthSetting
+            sourceAuth.DeviceAuthMethod = "None"
         Else
             ' Settings carry over only when both devices use the same method. Any other pairing
             ' falls to the final Else and resets everything to "None".
