@@ -12,10 +12,17 @@ Public Class CUser
     ''' <returns>変換後データ(V40)</returns>
     Public Shared Function CreateCollection(ByVal sourceList As v2.DataObject.Device.UserAuth.CUserInfoCollection) As v4.DataObjectV40.Device.UserAuth.CUserInfoCollection
         ' Uses the V20-to-V23-to-V30-to-V40 chain. The IsEnableOther carry-over that ConvertItem
-        ' does is not repeated in this method.
+        ' does is applied to each item afterwards.
         Dim ret As v4.DataObjectV40.Device.UserAuth.CUserInfoCollection
         Dim retV30 As v3.DataObjectV30.Device.UserAuth.CUserInfoCollection = v4.DataConvertV40.UnityToUnity.V23toV30.UserAuth.CUser.CreateCollection(v2.DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.CreateCollection(sourceList))
         ret = v4.DataConvertV40.UnityToUnity.V30toV40.UserAuth.CUser.CreateCollection(retV30)
+        If ret IsNot Nothing AndAlso sourceList IsNot Nothing Then
+            ' 手動宛先入力とUSB保存はV20の「その他」の許可設定を引き継ぐ
+            For i As Integer = 0 To Math.Min(ret.Count, sourceList.Count) - 1
+                ret(i).AuthUserSetting.FunctionLimit.IsEnableAddressManualInput = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                ret(i).AuthUserSetting.FunctionLimit.IsEnableScanToUsb = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+            Next
+        End If
         Return ret
     End Function
 
