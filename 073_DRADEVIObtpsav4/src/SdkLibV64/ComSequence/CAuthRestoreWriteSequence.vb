@@ -272,8 +272,8 @@ Public Class CAuthRestoreWriteSequence : Inherits CSdkSequence : Implements ICom
 
         Me.myLogger.LogHeader(Logger.CResourceUtility.GetResourceMessage("Common.Function.AuthRestore"))
 
-        ' Connect, login and the support-function read return before the Try, so the Finally with
-        ' unlock, logout and log footer does not run for them.
+        ' Connect and login return before the Try, so the Finally with unlock, logout and log
+        ' footer does not run for them.
         If Me.Connect(Me.m_DeviceManagementInfo) = False Then
             Me.LastError = ESDKLIBERROR.CONNECT
             Return False
@@ -289,12 +289,12 @@ Public Class CAuthRestoreWriteSequence : Inherits CSdkSequence : Implements ICom
 
         If AFTER_LOGIN_WAIT <> 0 Then System.Threading.Thread.Sleep(AFTER_LOGIN_WAIT)
 
-        If Me.GetDeviceInfo_SupportFunction = False Then
-            Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
-            Return False
-        End If
-
         Try
+
+            If Me.GetDeviceInfo_SupportFunction = False Then
+                Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Return False
+            End If
 
             ' The lock is taken inside the Try, so every later return passes through the Finally
             ' that releases it. ExitDeviceLock is called there even when taking the lock failed.
@@ -315,21 +315,22 @@ Public Class CAuthRestoreWriteSequence : Inherits CSdkSequence : Implements ICom
             ' dialog.
             If _obj = EAuditLogStatus.Full Then
                 Dim _msgbox As New Gui.Utility.CMessageBox
-                RaiseEvent PauseProgress(True)
+                RaiseEvent PauseProgress(False)
 
                 Gui.Utility.CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
-                RaiseEvent PauseProgress(False)
+                RaiseEvent PauseProgress(True)
+                Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                 Return False
             ElseIf _obj = EAuditLogStatus.NearFull Then
                 Dim _msgbox As New Gui.Utility.CMessageBox
-                RaiseEvent PauseProgress(True)
+                RaiseEvent PauseProgress(False)
 
                 If (Gui.Utility.CMessageBox.ShowYesNoWarning(Me.m_Parent, "WARNING_LOG_NEARFULL") = Windows.Forms.DialogResult.No) Then
-                    RaiseEvent PauseProgress(False)
+                    RaiseEvent PauseProgress(True)
                     Me.LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 End If
-                RaiseEvent PauseProgress(False)
+                RaiseEvent PauseProgress(True)
             End If
             '--- 処理追加 End ---'
 
@@ -438,8 +439,7 @@ Public Class CAuthRestoreWriteSequence : Inherits CSdkSequence : Implements ICom
                 End If
 
                 ' Only in this branch. With DeviceAndExtServer, DeviceDataB02 keeps the device's
-                ' own values, and the job store check and the CardAuth/BiometricAuth choice below
-                ' read those values.
+                ' own values, and the CardAuth/BiometricAuth choice below reads those values.
                 Me.m_targetDevice.DeviceDataB02 = Me.m_targetDevice.DeviceData.Copy()
 
             End If
@@ -517,7 +517,7 @@ Public Class CAuthRestoreWriteSequence : Inherits CSdkSequence : Implements ICom
                 '◆IsPrinterJobStoreModeのチェック
                 If Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod.Equals("None") AndAlso _
                     Not Me.m_targetDevice.DeviceData.Authentication.AuthSetting.TrackMode.IsWithUserAuthentication AndAlso _
-                    Not Me.m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod.Equals("None") AndAlso Me.m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.IsPrinterJobStoreMode Then
+                    Not DeviceAuthMethod.Equals("None") AndAlso _AuthDeviceSetting.IsPrinterJobStoreMode Then
                     ' Job store mode is turned off only when four things hold: the restored data
                     ' has no auth device method, track mode is not with user authentication, the
                     ' device's current method is not None, and job store mode is on.
@@ -537,8 +537,9 @@ Public Class CAuthRestoreWriteSequence : Inherits CSdkSequence : Implements ICom
 
                 End If
 
-                ' The branch follows DeviceDataB02's method, not the restored one.
-                If Me.m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod.Equals("CardAuth") Then
+                ' The branch follows DeviceDataB02's method, not the restored one, and runs only when
+                ' the caller allowed user authentication data in the constructor.
+                If Me.m_CanRestoreUserAuthData AndAlso Me.m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod.Equals("CardAuth") Then
 
                     If Me.m_CanRestoreAuthDevice = False Then
                         If DeviceAuthMethod = "CardAuth" Then
@@ -554,7 +555,7 @@ Public Class CAuthRestoreWriteSequence : Inherits CSdkSequence : Implements ICom
                         Return False
                     End If
 
-                ElseIf Me.m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod.Equals("BiometricAuth") Then
+                ElseIf Me.m_CanRestoreUserAuthData AndAlso Me.m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod.Equals("BiometricAuth") Then
                     Dim RegisterUserList As DataObjectV64.Device.UserAuth.CUserInfoCollection = Nothing
                     ' Biometric users are written through a separate register list built from the
                     ' user collection.
@@ -655,7 +656,7 @@ Public Class CAuthRestoreWriteSequence : Inherits CSdkSequence : Implements ICom
             Return True
 
         Catch ex As Exception
-
+            Me.LastError = ESDKLIBERROR.SET_AUTHSETTING
         Finally
             Try
 
