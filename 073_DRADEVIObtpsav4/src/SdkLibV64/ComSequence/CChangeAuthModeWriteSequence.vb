@@ -43,6 +43,8 @@ Namespace SdkLibV64.ComSequence
 
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Exit Sub
             End If
             ' m_ResultDevice starts as a copy of the device taken before any change. When
             ' WriteDeviceInfo fails, Device returns this copy unchanged.
@@ -84,26 +86,25 @@ Namespace SdkLibV64.ComSequence
             LastError = ESDKLIBERROR.NO_ERROR
             RaiseEvent NextProgress(20)
             myLogger.LogHeader(CResourceUtility.GetResourceMessage("Common.Function.ChangeAuthMode"))
-            If Connect(m_DeviceManagementInfo) = False Then
-                LastError = ESDKLIBERROR.CONNECT
-                Return False
-            End If
-            RaiseEvent NextProgress(30)
-            If Login() = False Then
-                LastError = ESDKLIBERROR.LOGIN
-                Return False
-            End If
-            ' AFTER_LOGIN_WAIT is in milliseconds, and zero skips the pause.
-            If AFTER_LOGIN_WAIT <> 0 Then
-                System.Threading.Thread.Sleep(AFTER_LOGIN_WAIT)
-            End If
-
-            If Not GetDeviceInfo_SupportFunction() Then
-                LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
-                Return False
-            End If
-
             Try
+                If Connect(m_DeviceManagementInfo) = False Then
+                    LastError = ESDKLIBERROR.CONNECT
+                    Return False
+                End If
+                RaiseEvent NextProgress(30)
+                If Login() = False Then
+                    LastError = ESDKLIBERROR.LOGIN
+                    Return False
+                End If
+                ' AFTER_LOGIN_WAIT is in milliseconds, and zero skips the pause.
+                If AFTER_LOGIN_WAIT <> 0 Then
+                    System.Threading.Thread.Sleep(AFTER_LOGIN_WAIT)
+                End If
+
+                If Not GetDeviceInfo_SupportFunction() Then
+                    LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                    Return False
+                End If
 
                 If Not (EnterDeviceLock()) Then
                     LastError = ESDKLIBERROR.DEVICE_LOCK
@@ -120,9 +121,11 @@ Namespace SdkLibV64.ComSequence
                 ' with the parent form disabled, and a "No" answer stops with USER_CANCEL.
                 Select Case oAuditLogState
                     Case EAuditLogStatus.Full
+                        LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                         Dim cErrorMessage As New CMessageBox()
-                        Me.progressResume()
+                        Me.progressSuspend()
                         CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
+                        Me.progressResume()
                         Return False
                     Case EAuditLogStatus.NearFull
                         Dim cWarning As New CMessageBox()
@@ -435,9 +438,8 @@ Namespace SdkLibV64.ComSequence
             Catch ex As Exception
             Finally
                 Try
-                    ' This block runs on every return from the Try, including success. Returns
-                    ' made before the Try, on connect, login or support-function failure, skip it,
-                    ' so they get no unlock, no logout and no log footer.
+                    ' This block runs on every return from the Try, including success and connect,
+                    ' login or support-function failure.
                     If LastError <> ESDKLIBERROR.NO_ERROR Then
                         ' The backup path is non-empty only once step 153 has run. Failures before
                         ' that point do not enable SuperRestore.
@@ -581,7 +583,7 @@ Namespace SdkLibV64.ComSequence
                                                         "</BoxInfo>" & _
                                                     "</AppReqChangeUserBoxOwner>", m_AuthKey, _
                                                                                     m_LockKey, _
-                                                                                    oBoxInfo.CreateInf.UserName, _
+                                                                                    System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), _
                                                                                     String.Format("<ServerIndex>{0}</ServerIndex>", iServerIndex.ToString()), _
                                                                                     oBoxInfo.BoxID)
                         Else
@@ -600,7 +602,7 @@ Namespace SdkLibV64.ComSequence
                                                         "</BoxInfo>" & _
                                                     "</AppReqChangeUserBoxOwner>", m_AuthKey, _
                                                                                     m_LockKey, _
-                                                                                    oBoxInfo.CreateInf.UserName, _
+                                                                                    System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), _
                                                                                     "", _
                                                                                     oBoxInfo.BoxID)
                         End If
