@@ -40,6 +40,8 @@ Namespace SdkLibV64.ComSequence
 
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Exit Sub
             End If
 
             ' The result device is a copy, so a failed run leaves the caller's device untouched.
@@ -74,6 +76,8 @@ Namespace SdkLibV64.ComSequence
 
             If Connect(Me.m_DeviceManagementInfo) = False Then
                 Me.LastError = ESDKLIBERROR.CONNECT
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                Me.myLogger.Close()
                 WriteDeviceInfo = False
                 Exit Function
             End If
@@ -81,6 +85,8 @@ Namespace SdkLibV64.ComSequence
 
             If Me.Login() = False Then
                 Me.LastError = ESDKLIBERROR.LOGIN
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                Me.myLogger.Close()
                 WriteDeviceInfo = False
                 Exit Function
             End If
@@ -90,6 +96,9 @@ Namespace SdkLibV64.ComSequence
             End If
             If Me.GetDeviceInfo_SupportFunction() = False Then
                 Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Me.Logout()
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                Me.myLogger.Close()
                 WriteDeviceInfo = False
                 Exit Function
             End If
@@ -110,8 +119,10 @@ Namespace SdkLibV64.ComSequence
                     ' open.
                     If oAuditLogStatus = CSdkSequence.EAuditLogStatus.Full Then
                         Dim dlg As New Gui.Utility.CMessageBox
-                        progressResume()
+                        progressSuspend()
                         Gui.Utility.CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
+                        Me.progressResume()
+                        Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                         Return False
                     ElseIf oAuditLogStatus = CSdkSequence.EAuditLogStatus.NearFull Then
                         Dim dlg As New Gui.Utility.CMessageBox
@@ -165,7 +176,7 @@ Namespace SdkLibV64.ComSequence
                 ' Colons in the host address are replaced with underscores because a colon is not
                 ' allowed in a Windows file name; an IPv6 address would otherwise give an unusable
                 ' backup path.
-                cipherdata = Me.m_DataFolder & System.IO.Path.DirectorySeparatorChar & CBackupConst.GetBackupFileName(Me.m_DeviceManagementInfo.HostAddress.Replace(":", "_"), CBackupConst.EFunctionType.AuthModeChange)
+                cipherdata = Me.m_DataFolder & System.IO.Path.DirectorySeparatorChar & CBackupConst.GetBackupFileName(Me.m_DeviceManagementInfo.HostAddress.Replace(":", "_"), CBackupConst.EFunctionType.CounterChange)
 
                 Dim oBackupContainer As CCommonBackupContainer = CBackupDataFactory.CreateSystemBackupContainer( _
                                                                         CConvertUtil.ConvertDeviceManagementInfo(m_DeviceManagementInfo), _
@@ -473,7 +484,7 @@ Namespace SdkLibV64.ComSequence
                                                           "<BoxInfo>" & _
                                                               "<BoxID>{4}</BoxID>" & _
                                                           "</BoxInfo>" & _
-                                                      "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, oBoxInfo.CreateInf.UserName, _
+                                                      "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), _
                                                                                      String.Format("<ServerIndex>{0}</ServerIndex>", oServerIndex.ToString), oBoxInfo.BoxID)
                         Else
                             strRequest = String.Format("<AppReqChangeUserBoxOwner>" & _
@@ -489,7 +500,7 @@ Namespace SdkLibV64.ComSequence
                                                           "<BoxInfo>" & _
                                                               "<BoxID>{4}</BoxID>" & _
                                                           "</BoxInfo>" & _
-                                                      "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, oBoxInfo.CreateInf.UserName, _
+                                                      "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), _
                                                                                      "", oBoxInfo.BoxID)
 
                         End If
