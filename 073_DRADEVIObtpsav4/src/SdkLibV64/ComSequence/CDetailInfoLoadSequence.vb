@@ -93,11 +93,13 @@ Namespace SdkLibV64.ComSequence
                             progressResume()
                             LastError = ESDKLIBERROR.USER_CANCEL
                             m_LastError = ESDKLIBERROR.USER_CANCEL
+                            frmAdminPasswordInputView.Dispose()
                             Exit Sub
                         Else
                             ' The dialog hands back a management info object, and later steps use
                             ' that one.
                             m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
+                            frmAdminPasswordInputView.Dispose()
                         End If
 
                         '再開
@@ -223,6 +225,9 @@ Namespace SdkLibV64.ComSequence
                 m_LastError = ESDKLIBERROR.USER_CANCEL
 
             Catch ex As Exception
+                If Not m_ExecuteResult AndAlso m_LastError = ESDKLIBERROR.NO_ERROR Then
+                    m_LastError = ESDKLIBERROR.UNKNOWN
+                End If
 
             Finally
 
@@ -326,6 +331,7 @@ Namespace SdkLibV64.ComSequence
                         If Me.myDialogResult = Windows.Forms.DialogResult.Cancel Then
                             '再開
                             progressResume()
+                            Me.frmCommunicationSetting.Dispose()
                             Me.LastError = ESDKLIBERROR.USER_CANCEL
                             Return False
                         End If
@@ -334,6 +340,7 @@ Namespace SdkLibV64.ComSequence
                         progressResume()
                         '入力された値をコピー
                         m_DeviceManagementInfo = frmCommunicationSetting.DeviceManagementInfoData
+                        Me.frmCommunicationSetting.Dispose()
 
                         If Not Me.Connect(m_DeviceManagementInfo) Then
                             Me.LastError = ESDKLIBERROR.CONNECT
@@ -381,6 +388,8 @@ Namespace SdkLibV64.ComSequence
                             ' exposes after the run.
                             Me.m_DeviceManagementInfo.OpenApiInfo.ConfirmedSsl = True
                         Else
+                            Me.frmSSLWarning.Dispose()
+                            Me.frmSSLWarning = Nothing
                             '再開
                             progressResume()
                             Me.LastError = ESDKLIBERROR.USER_CANCEL
@@ -404,6 +413,8 @@ Namespace SdkLibV64.ComSequence
                         Me.frmSSLNone_Warning.ModelName = Me.m_DeviceManagementInfo.ModelName
 
                         m_ParentForm.Invoke(New showMessageDelegate(AddressOf ShowSSLNone_WarningMessage))
+                        Me.frmSSLNone_Warning.Dispose()
+                        Me.frmSSLNone_Warning = Nothing
 
                         If myDialogResult <> Windows.Forms.DialogResult.OK Then
                             progressResume()
@@ -445,12 +456,14 @@ Namespace SdkLibV64.ComSequence
                                 '再開
                                 progressResume()
                                 LastError = ESDKLIBERROR.USER_CANCEL
+                                frmAdminPasswordInputView.Dispose()
                                 Return False
 
                             End If
 
                             'パスワードの上書き
                             m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
+                            frmAdminPasswordInputView.Dispose()
 
                             '再開
                             progressResume()
@@ -774,6 +787,7 @@ Namespace SdkLibV64.ComSequence
                         If Me.myDialogResult = Windows.Forms.DialogResult.Cancel Then
                             '再開
                             progressResume()
+                            Me.frmCommunicationSetting.Dispose()
                             Me.LastError = ESDKLIBERROR.USER_CANCEL
                             Return False
                         End If
@@ -782,6 +796,7 @@ Namespace SdkLibV64.ComSequence
                         progressResume()
                         '入力された値をコピー
                         m_DeviceManagementInfo = frmCommunicationSetting.DeviceManagementInfoData
+                        Me.frmCommunicationSetting.Dispose()
 
                         If Not Me.Connect(m_DeviceManagementInfo) Then
                             Me.LastError = ESDKLIBERROR.CONNECT
@@ -827,9 +842,11 @@ Namespace SdkLibV64.ComSequence
                                 '再開
                                 progressResume()
                                 LastError = ESDKLIBERROR.USER_CANCEL
+                                frmAdminPasswordInputView.Dispose()
                                 Return False
                             Else
                                 m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
+                                frmAdminPasswordInputView.Dispose()
                             End If
 
                             '再開
@@ -849,6 +866,9 @@ Namespace SdkLibV64.ComSequence
                 Return True
 
             Catch ex As Exception
+                If m_LastError = ESDKLIBERROR.NO_ERROR Then
+                    m_LastError = ESDKLIBERROR.UNKNOWN
+                End If
 
             Finally
 
