@@ -102,6 +102,7 @@ Namespace SdkLibV64.ComSequence
                 Return m_Fault.faultstring
             End Get
             Set(ByVal value As String)
+                If m_Fault Is Nothing Then Return
                 m_Fault.faultstring = value
             End Set
         End Property
@@ -116,6 +117,7 @@ Namespace SdkLibV64.ComSequence
                 End If
             End Get
             Set(ByVal value As Integer)
+                If m_Fault Is Nothing Then Return
                 m_Fault.faultcode = CStr(value)
             End Set
         End Property
@@ -211,8 +213,10 @@ Namespace SdkLibV64.ComSequence
                         '取得した最新の情報のログ状態が「満杯」だったら、
                         Dim mymsg As New CMessageBox()
                         '「ERROR_LOG_FULL」というmessagebox(error1)をだす
-                        progressResume()
+                        progressSuspend()
                         CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                        progressResume()
+                        Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                         Return False
                     ElseIf auditLogStatus = EAuditLogStatus.NearFull Then
                         Dim mymsg As New CMessageBox()
