@@ -410,6 +410,7 @@ Namespace SdkLibV64.ComSequence
         ''' <returns>対象デバイス情報</returns>
         Public Shared Function ImportLocalFile(ByVal _FileName As String, ByVal cryptoKey As String) As DataObjectV64.CDevice
             Dim container As BackupV64.CCommonBackupContainer = BackupV64.CBackupDataFactory.LoadFromFileWithCrypto(_FileName, cryptoKey)
+            If container Is Nothing Then Return Nothing
             ' Only the first MFP entry of the imported file is returned, and the header version is
             ' not compared as it is in SaveLocalFile.
             Return container.MfpDataList(0).IntegratedMfpData.Device
