@@ -62,6 +62,7 @@ Namespace SdkLibV64.ComSequence
             ' Built once, e.g. a list of 10 gives "/10", and it is appended to each progress
             ' message.
             Dim listCount As String = "/" & CStr(SMimeList.Count)
+            Dim tempAttachment As String = Nothing
             Try
                 For count As Integer = 0 To SMimeList.Count - 1
 
@@ -75,6 +76,7 @@ Namespace SdkLibV64.ComSequence
                     ' The address number and a random number are joined, e.g. AddressNo 12 and
                     ' random 987 give "abbrcerttemp_12987.bin" in m_DataFolder.
                     strSmimeAttachment = String.Format(m_DataFolder & "\abbrcerttemp_{0}{1}.bin", smimedata.AddressNo, m_rnd.Next())
+                    tempAttachment = strSmimeAttachment
                     '' ìKêKÉtÉ@ÉCÉãê∂ê¨
                     CMessageUtility.MakeAttachDataFile(strSmimeAttachment, smimedata.CertData, dataSize)
 
@@ -165,6 +167,12 @@ Namespace SdkLibV64.ComSequence
                 ' Any exception inside the loop is logged as one "Exception" entry and turns into
                 ' False.
                 log("WriteAbbrSmime", False, "Exception")
+                Try
+                    If IO.File.Exists(tempAttachment) Then
+                        IO.File.Delete(tempAttachment)
+                    End If
+                Catch
+                End Try
                 Return False
 
             Finally
@@ -331,6 +339,12 @@ Namespace SdkLibV64.ComSequence
                 Dim exMessage As String = ex.Message
                 ' Any exception in the loop is reported as False.
                 log("WriteAbbrPhoto", False, "Exception")
+                Try
+                    If IO.File.Exists(strPhotoPath) Then
+                        IO.File.Delete(strPhotoPath)
+                    End If
+                Catch
+                End Try
                 Return False
             End Try
 
@@ -372,6 +386,7 @@ Namespace SdkLibV64.ComSequence
 
             '-- Start CallBackí ímë—êM
             SetStartCallBack(IIf(m_Req.MsgVersion = 4, "AppReqSetSMime", "AppReqSetAddressData"))
+            Dim tempAttachment As String = Nothing
 
             Try
                 ' The keys come from the target device's own collection, not from a parameter.
@@ -402,6 +417,7 @@ Namespace SdkLibV64.ComSequence
                     Dim strSmimeAttachment As String
                     ' E.g. KeyNo 5 and random 41 give "progrcerttemp_541.bin".
                     strSmimeAttachment = String.Format(m_DataFolder & "\progrcerttemp_{0}{1}.bin", progKey.KeyNo, m_rnd.Next())
+                    tempAttachment = strSmimeAttachment
                     '' ìKêKÉtÉ@ÉCÉãê∂ê¨
                     CMessageUtility.MakeAttachDataFile(strSmimeAttachment, certBin, dataSize)
 
@@ -480,6 +496,12 @@ Namespace SdkLibV64.ComSequence
 
             Catch ex As Exception
                 log("WriteProgramKeySmime", False, "Exception")
+                Try
+                    If IO.File.Exists(tempAttachment) Then
+                        IO.File.Delete(tempAttachment)
+                    End If
+                Catch
+                End Try
                 Return False
 
             Finally
