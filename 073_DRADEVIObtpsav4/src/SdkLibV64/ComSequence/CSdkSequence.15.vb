@@ -452,7 +452,7 @@ Partial Public MustInherit Class CSdkSequence
                         End If
 
                         ' A rejected group is logged and the loop goes on to the next entry. The
-                        ' method returns True unless an exception reaches the outer Catch.
+                        ' method returns False after the loop if any group was rejected.
                         log("RegistGroupAbbr", False, grpObj.Name)
 
                     End If
@@ -461,7 +461,7 @@ Partial Public MustInherit Class CSdkSequence
 
             Next
 
-            Return True
+            Return successCount = doingNo
         Catch ex As Exception
             Return False
         Finally
