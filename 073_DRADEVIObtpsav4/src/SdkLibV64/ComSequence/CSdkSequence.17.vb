@@ -221,8 +221,7 @@ Namespace SdkLibV64.ComSequence
             Dim nExpectCompleted As Integer = 0
 
             ' Any exception, whether from logging, the request or storing the values, returns
-            ' False without touching m_Fault. After a caught exception, m_Fault still holds
-            ' whatever an earlier step left there, or nothing.
+            ' False with m_Fault cleared.
             Try
                 myLogger.XmlLog("GetNetworkSetting_Bonjour_In", strRequest)
                 ' If this call throws, m_Response is not assigned and keeps the previous item's
@@ -248,6 +247,7 @@ Namespace SdkLibV64.ComSequence
                 ' True means the response was acknowledged and its values were stored.
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -266,7 +266,7 @@ Namespace SdkLibV64.ComSequence
             Dim nExpectCompleted As Integer = 0
 
             ' Second step of GetNetworkSetting(). A False here stops that sequence with Bonjour
-            ' already stored. A caught exception leaves m_Fault as an earlier step set it.
+            ' already stored. A caught exception clears m_Fault.
             Try
                 myLogger.XmlLog("GetNetworkSetting_Filtering_In", strRequest)
                 Dim strResponse As String = m_Req.Request("AppReqGetDeviceInfoDetail", nExpectAccepted, nExpectCompleted, strRequest)
@@ -287,6 +287,7 @@ Namespace SdkLibV64.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -326,6 +327,7 @@ Namespace SdkLibV64.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -364,6 +366,7 @@ Namespace SdkLibV64.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -382,7 +385,7 @@ Namespace SdkLibV64.ComSequence
             Dim nExpectCompleted As Integer = 0
 
             ' Fifth step of GetNetworkSetting(). A caught exception returns False with m_Fault
-            ' left from earlier.
+            ' cleared.
             Try
                 myLogger.XmlLog("GetNetworkSetting_Ipp_In", strRequest)
                 Dim strResponse As String = m_Req.Request("AppReqGetDeviceInfoDetail", nExpectAccepted, nExpectCompleted, strRequest)
@@ -403,6 +406,7 @@ Namespace SdkLibV64.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -441,6 +445,7 @@ Namespace SdkLibV64.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -458,8 +463,8 @@ Namespace SdkLibV64.ComSequence
             Dim nExpectAccepted As Integer = 0
             Dim nExpectCompleted As Integer = 0
 
-            ' Seventh step of GetNetworkSetting(). A caught exception returns False without
-            ' setting m_Fault.
+            ' Seventh step of GetNetworkSetting(). A caught exception returns False and
+            ' clears m_Fault.
             Try
                 myLogger.XmlLog("GetNetworkSetting_Ldap_In", strRequest)
                 Dim strResponse As String = m_Req.Request("AppReqGetDeviceInfoDetail", nExpectAccepted, nExpectCompleted, strRequest)
@@ -480,6 +485,7 @@ Namespace SdkLibV64.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -518,6 +524,7 @@ Namespace SdkLibV64.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -557,6 +564,7 @@ Namespace SdkLibV64.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -596,6 +604,7 @@ Namespace SdkLibV64.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -635,6 +644,7 @@ Namespace SdkLibV64.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -653,7 +663,7 @@ Namespace SdkLibV64.ComSequence
             Dim nExpectCompleted As Integer = 0
 
             ' Twelfth step of GetNetworkSetting(). A caught exception returns False with m_Fault
-            ' left from earlier.
+            ' cleared.
             Try
                 myLogger.XmlLog("GetNetworkSetting_NetworkFax_In", strRequest)
                 Dim strResponse As String = m_Req.Request("AppReqGetDeviceInfoDetail", nExpectAccepted, nExpectCompleted, strRequest)
@@ -674,6 +684,7 @@ Namespace SdkLibV64.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -713,6 +724,7 @@ Namespace SdkLibV64.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
