@@ -91,7 +91,7 @@ Namespace SdkLibV64.ComSequence
                                        "<Type>" & "User" & "</Type>" & _
                                        "<Attribute>" & "Private" & "</Attribute>" & _
                                        "</BoxAttribute>" & _
-                                       "<Name>" & new_busername & "</Name>" & _
+                                       "<Name>" & CMessageUtility.ToSafeHtml(new_busername) & "</Name>" & _
                                        "<SearchKey>" & "Other" & "</SearchKey>" & _
                                        "<WellUse>" & "false" & "</WellUse>" & _
                                        "</BoxInfo>" & _
