@@ -268,6 +268,7 @@ Namespace SdkLibV64.ComSequence
 
             ' The archive is extracted into the same WSDL folder that holds the archives.
             CZipUtility.ExtractZip(zipdir, Me.m_DataFolder & "\Define\ZeusSZX0Ph10Plugin\WSDL")
+            Return True
 
             '--------------------------------------------------
             '処理ここまで
@@ -713,7 +714,10 @@ Namespace SdkLibV64.ComSequence
                 Return False
             Finally
                 If File.Exists(attachfile) Then
-                    File.Delete(attachfile)
+                    Try
+                        File.Delete(attachfile)
+                    Catch ex As Exception
+                    End Try
                 End If
             End Try
 
@@ -810,7 +814,10 @@ Namespace SdkLibV64.ComSequence
             Finally
 
                 If File.Exists(attachfile) Then
-                    File.Delete(attachfile)
+                    Try
+                        File.Delete(attachfile)
+                    Catch ex As Exception
+                    End Try
                 End If
 
             End Try
