@@ -44,7 +44,7 @@ Namespace SdkLibV64.ComSequence
             Dim targetYear As Integer
             Dim targetMonth As Integer
             For targetYear = startYear To lastYear
-                For targetMonth = startMonth To lastMonth
+                For targetMonth = If(targetYear = startYear, startMonth, 1) To If(targetYear = lastYear, lastMonth, 12)
                     ' The month data is taken from DeviceData, not DeviceDataB02.
                     workingDayMsg = GetWorkingDaySettingListMessage(m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.WorkingDaySetting.WorkingDaySettingList.GetMonthlySetting(targetYear, targetMonth), m_MessageNamespace)
                     ' One request per month, each carrying its own Year and Month elements.
@@ -557,6 +557,7 @@ Namespace SdkLibV64.ComSequence
                             End If
 
                         Catch ex As Exception
+                            log("Get_SMIME", False)
                         Finally
                             ' Runs on success, on a rejected reply and on an exception, so no
                             ' temporary file is left behind for this entry.
@@ -642,6 +643,7 @@ Namespace SdkLibV64.ComSequence
                             End If
 
                         Catch ex As Exception
+                            log("GetAbbrPhoto", False, CResourceUtility.GetResourceMessage("Photo"))
                         Finally
                             ' Runs on every path out of the inner Try, including the early Return
                             ' False.
@@ -720,6 +722,7 @@ Namespace SdkLibV64.ComSequence
                             End If
 
                         Catch ex As Exception
+                            log("GetProgramKeySmime", False, progkey.KeyNo)
                         Finally
                             ' Runs on every path out of the inner Try, so no temporary file is
                             ' left behind for this key.
