@@ -480,10 +480,12 @@ Partial Public MustInherit Class CSdkSequence
     Public ReadOnly Property LogStatusString() As String
         Get
             ' "".Equals(Nothing) is False, so a status of Nothing is returned as Nothing, while an
-            ' empty status always returns an empty string.
+            ' empty status returns "Full" when the current fault reports the audit log limit, and
+            ' an empty string otherwise.
             If "".Equals(m_LogStatusString) Then
                 If Not m_Fault Is Nothing AndAlso Not m_Fault.detail Is Nothing AndAlso Not m_Fault.detail.Result Is Nothing AndAlso CSdkSequence.OPENAPI_ERROR_OverInspectLogLimit.Equals(m_Fault.detail.Result.ErrorDetails) Then
                     Dim tmpStatus As String = "Full" & "" '3137_監査ログロック対応で追加
+                    Return tmpStatus
                 End If
                 Return ""
             End If
