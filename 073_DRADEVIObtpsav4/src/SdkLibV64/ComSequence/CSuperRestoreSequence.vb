@@ -207,7 +207,7 @@ Public Class CSuperRestoreSequence
                         Request = String.Format(sReqData,
                                          m_AuthKey,
                                          m_LockKey,
-                                         mboxInfo.CreateInf.UserName, _
+                                         System.Security.SecurityElement.Escape(mboxInfo.CreateInf.UserName), _
                                          String.Format("<ServerIndex>{0}</ServerIndex>", mServerIndex.ToString), _
                                          mboxInfo.BoxID)
                     Else
@@ -229,7 +229,7 @@ Public Class CSuperRestoreSequence
                         Request = String.Format(sReqData,
                                          m_AuthKey,
                                          m_LockKey,
-                                         mboxInfo.CreateInf.UserName, _
+                                         System.Security.SecurityElement.Escape(mboxInfo.CreateInf.UserName), _
                                          "", _
                                          mboxInfo.BoxID)
                     End If
@@ -395,7 +395,6 @@ Public Class CSuperRestoreSequence
                 If myDialogResult = Windows.Forms.DialogResult.Cancel Then
                     progressResume()
                     Me.LastError = ESDKLIBERROR.USER_CANCEL
-                    RaiseEvent TaskEnd()
                     Exit Sub
 
                 Else
@@ -471,7 +470,6 @@ Public Class CSuperRestoreSequence
                 If myDialogResult = Windows.Forms.DialogResult.Cancel Then
                     progressResume()
                     Me.LastError = ESDKLIBERROR.USER_CANCEL
-                    RaiseEvent TaskEnd()
                     Exit Sub
 
                 Else
@@ -483,7 +481,6 @@ Public Class CSuperRestoreSequence
                 If Me.Login = False Then
                     Me.LastError = ESDKLIBERROR.LOGIN
                     m_result = False
-                    RaiseEvent TaskEnd()
                     Exit Sub
                 End If
 
@@ -496,7 +493,6 @@ Public Class CSuperRestoreSequence
             If Me.GetDeviceInfo_SupportFunction() = False Then
                 Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                 m_result = False
-                RaiseEvent TaskEnd()
                 Exit Sub
             End If
 
@@ -521,8 +517,10 @@ Public Class CSuperRestoreSequence
             ' the user decide.
             If currentStatus = EAuditLogStatus.Full Then
                 Dim msgbox As Gui.Utility.CMessageBox = New Gui.Utility.CMessageBox()
-                progressResume()
+                progressSuspend()
                 Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                progressResume()
+                Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                 m_result = False
                 Exit Sub
             ElseIf currentStatus = EAuditLogStatus.NearFull Then
