@@ -301,21 +301,21 @@ Namespace SdkLibV69.ComSequence
         Me.myLogger.XmlLog("WriteNetworkWebDav_Out", strReply)
         Me.m_Response = strReply
         If CMessageUtility.IsAck(strReply, Me.m_MessageNamespace) Then
-          Me.log("WriteNetworkWindowsNetwork", True)
+          Me.log("WriteNetworkWebDav", True)
         Else
           Try
             Me.m_Fault = CMessageUtility.GetFault(strReply, Me.m_MessageNamespace)
             Me.GetOpenApiError()
           Catch ex As Exception
           End Try
-          Me.log("WriteNetworkWindowsNetwork", False)
+          Me.log("WriteNetworkWebDav", False)
           Return False
         End If
 
         Return True
 
       Catch ex As Exception
-        Me.log("WriteNetworkWindowsNetwork", False)
+        Me.log("WriteNetworkWebDav", False)
         Return False
       End Try
     End Function

@@ -222,7 +222,7 @@ FuncExit:
                 m_Response = returnedMessage
 
                 If (CMessageUtility.IsAck(returnedMessage, m_MessageNamespace)) Then
-                    log("WriteNetworkWindowsNetwork", True)
+                    log("WriteNetworkWebDav", True)
                 Else
 
                     Try
@@ -231,14 +231,14 @@ FuncExit:
                     Catch ex As Exception
                     End Try
 
-                    log("WriteNetworkWindowsNetwork", False)
+                    log("WriteNetworkWebDav", False)
                     ret = False
                     GoTo FuncExit
                 End If
                 ret = True
 
             Catch ex As Exception
-                log("WriteNetworkWindowsNetwork", False)
+                log("WriteNetworkWebDav", False)
                 ret = False
 
             End Try

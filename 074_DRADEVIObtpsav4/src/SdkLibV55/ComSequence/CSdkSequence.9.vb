@@ -140,19 +140,19 @@ Namespace SdkLibV55.ComSequence
                 myLogger.XmlLog("WriteNetworkWebDav_Out", response)
                 m_Response = response
                 If CMessageUtility.IsAck(response, m_MessageNamespace) = True Then
-                    log("WriteNetworkWindowsNetwork", True)
+                    log("WriteNetworkWebDav", True)
                 Else
                     Try
                         m_Fault = CMessageUtility.GetFault(response, m_MessageNamespace)
                         GetOpenApiError()
                     Catch ex As Exception
                     End Try
-                    log("WriteNetworkWindowsNetwork", False)
+                    log("WriteNetworkWebDav", False)
                     Return False
                 End If
                 Return True
             Catch ex As Exception
-                log("WriteNetworkWindowsNetwork", False)
+                log("WriteNetworkWebDav", False)
                 Return False
             End Try
         End Function

@@ -68,7 +68,7 @@ Partial Public MustInherit Class CSdkSequence
             m_Response = rtnMsg
 
             If CMessageUtility.IsAck(rtnMsg, m_MessageNamespace) Then
-                log("WriteNetworkWindowsNetwork", True)
+                log("WriteNetworkWebDav", True)
             Else
 
                 ' A response that cannot be parsed as a fault is ignored here, so the method still
@@ -79,12 +79,12 @@ Partial Public MustInherit Class CSdkSequence
                 Catch ex As Exception
                 End Try
 
-                log("WriteNetworkWindowsNetwork", False)
+                log("WriteNetworkWebDav", False)
                 Return False
             End If
             Return True
         Catch e As Exception
-            log("WriteNetworkWindowsNetwork", False)
+            log("WriteNetworkWebDav", False)
             Return False
         End Try
     End Function

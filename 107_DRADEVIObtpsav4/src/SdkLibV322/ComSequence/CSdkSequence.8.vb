@@ -36,7 +36,7 @@ Namespace SdkLibV322.ComSequence
                 m_Response = strResult
 
                 If CMessageUtility.IsAck(strResult, m_MessageNamespace) Then
-                    log("WriteNetworkWindowsNetwork", True)
+                    log("WriteNetworkWebDav", True)
                 Else
                     ' Fault parsing may fail on an unexpected reply; it is only for diagnostics,
                     ' so its exception is dropped and the False result still stands.
@@ -46,14 +46,14 @@ Namespace SdkLibV322.ComSequence
                     Catch ex As Exception
                         '特にエラー処理しない
                     End Try
-                    log("WriteNetworkWindowsNetwork", False)
+                    log("WriteNetworkWebDav", False)
                     Return False
                 End If
 
                 Return True
 
             Catch ex As Exception
-                log("WriteNetworkWindowsNetwork", False)
+                log("WriteNetworkWebDav", False)
                 Return False
             End Try
         End Function

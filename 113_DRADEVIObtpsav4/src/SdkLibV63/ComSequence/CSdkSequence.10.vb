@@ -225,7 +225,7 @@ Namespace SdkLibV63.ComSequence
 
                 'Ack判定
                 If CMessageUtility.IsAck(response, m_MessageNamespace) Then
-                    log("WriteNetworkWindowsNetwork", True)
+                    log("WriteNetworkWebDav", True)
                 Else
                     Try
                         m_Fault = CMessageUtility.GetFault(response, m_MessageNamespace)
@@ -234,14 +234,14 @@ Namespace SdkLibV63.ComSequence
 
                     Catch ex As Exception
                     End Try
-                    log("WriteNetworkWindowsNetwork", False)
+                    log("WriteNetworkWebDav", False)
                     Return False
                 End If
 
                 Return True
             Catch ex As Exception
                 'エラーログを設定
-                log("WriteNetworkWindowsNetwork", False)
+                log("WriteNetworkWebDav", False)
                 Return False
             End Try
 

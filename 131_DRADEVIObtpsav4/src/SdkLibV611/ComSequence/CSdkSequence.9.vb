@@ -390,7 +390,7 @@ Partial Public MustInherit Class CSdkSequence
             m_Response = response
 
             If CMessageUtility.IsAck(response, m_MessageNamespace) Then
-                log("WriteNetworkWindowsNetwork", True)
+                log("WriteNetworkWebDav", True)
                 Return True
             Else
                 Try
@@ -399,11 +399,11 @@ Partial Public MustInherit Class CSdkSequence
                     GetOpenApiError()
                 Catch ex As Exception
                 End Try
-                log("WriteNetworkWindowsNetwork", False)
+                log("WriteNetworkWebDav", False)
                 Return False
             End If
         Catch ex As Exception
-            log("WriteNetworkWindowsNetwork", False)
+            log("WriteNetworkWebDav", False)
             Return False
         End Try
     End Function

@@ -313,7 +313,7 @@ Namespace SdkLibV74.ComSequence
                 m_Response = responseStr
 
                 If CMessageUtility.IsAck(responseStr, m_MessageNamespace) Then
-                    log("WriteNetworkWindowsNetwork", True)
+                    log("WriteNetworkWebDav", True)
                 Else
                     Try
                         m_Fault = CMessageUtility.GetFault(responseStr, m_MessageNamespace)
@@ -321,12 +321,12 @@ Namespace SdkLibV74.ComSequence
                     Catch ex As Exception
 
                     End Try
-                    log("WriteNetworkWindowsNetwork", False)
+                    log("WriteNetworkWebDav", False)
                     Return False
                 End If
                 Return True
             Catch ex As Exception
-                log("WriteNetworkWindowsNetwork", False)
+                log("WriteNetworkWebDav", False)
                 Return False
             End Try
         End Function

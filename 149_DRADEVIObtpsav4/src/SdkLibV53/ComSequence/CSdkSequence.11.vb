@@ -104,20 +104,20 @@ Partial Public MustInherit Class CSdkSequence
 
             '新規ファイルの場合にもFault要素の存在しないAckが返ってくることがある。
             If CMessageUtility.IsAck(SetNetworkResponseMsg, m_MessageNamespace) Then
-                log("WriteNetworkWindowsNetwork", True)
+                log("WriteNetworkWebDav", True)
             Else
                 Try
                     Me.m_Fault = CMessageUtility.GetFault(SetNetworkResponseMsg, m_MessageNamespace)
                     GetOpenApiError()
                 Catch Ex As Exception
                 End Try
-                log("WriteNetworkWindowsNetwork", False)
+                log("WriteNetworkWebDav", False)
                 Return False
             End If
 
             Return True
         Catch ex As Exception
-            log("WriteNetworkWindowsNetwork", False)
+            log("WriteNetworkWebDav", False)
             Return False
         End Try
 

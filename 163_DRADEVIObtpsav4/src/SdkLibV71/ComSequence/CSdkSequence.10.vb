@@ -393,7 +393,7 @@ Namespace SdkLibV71.ComSequence
                 m_Response = strBody
 
                 If CMessageUtility.IsAck(strBody, m_MessageNamespace) Then
-                    log("WriteNetworkWindowsNetwork", True)
+                    log("WriteNetworkWebDav", True)
                     Return True
                 Else
 
@@ -403,13 +403,13 @@ Namespace SdkLibV71.ComSequence
                     Catch ex As Exception
                         ' NOP
                     End Try
-                    log("WriteNetworkWindowsNetwork", False)
+                    log("WriteNetworkWebDav", False)
                     Return False
 
                 End If
 
             Catch ex As Exception
-                log("WriteNetworkWindowsNetwork", False)
+                log("WriteNetworkWebDav", False)
                 Return False
             End Try
         End Function
