@@ -514,13 +514,13 @@ Namespace SdkLibV69.ComSequence
                         Return False
                     End If
                     '' ログ
-                    log("GetStorageSetting", True)
+                    log("GetConsumableList", True)
                 Else
                     m_Fault = Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
 
                     '' ログ
                     GetOpenApiError()
-                    log("GetStorageSetting", False)
+                    log("GetConsumableList", False)
                     ' エラーコードセット
                     LastError = ESDKLIBERROR.GET_OPTION
                     '' ログ
@@ -531,7 +531,7 @@ Namespace SdkLibV69.ComSequence
 
             Catch ex As Exception
                 '' ログ
-                log("GetStorageSetting", False)
+                log("GetConsumableList", False)
                 Return False
             End Try
 

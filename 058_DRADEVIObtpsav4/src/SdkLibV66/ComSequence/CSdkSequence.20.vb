@@ -523,14 +523,14 @@ Namespace SdkLibV66.ComSequence
                     If Not CMessageUtility.SetConsumableList(resMsg, m_MessageNamespace, m_targetDevice.AdminDeviceInfo.ConsumableList) Then
                         Return False
                     Else
-                        log("GetStorageSetting", True)
+                        log("GetConsumableList", True)
                     End If
 
                 Else
                     'Faultの場合
                     m_Fault = CMessageUtility.GetFault(resMsg, m_MessageNamespace)
                     GetOpenApiError()
-                    log("GetStorageSetting", False)
+                    log("GetConsumableList", False)
 
                     ' A fault on this request sets LastError to GET_OPTION, the same code used by
                     ' the part queries.
@@ -538,7 +538,7 @@ Namespace SdkLibV66.ComSequence
                     Return False
                 End If
             Catch ex As Exception
-                log("GetStorageSetting", False)
+                log("GetConsumableList", False)
 
                 Return False
             Finally
