@@ -583,13 +583,11 @@ Namespace SdkLibV69.ComSequence
                 myLogger.XmlLog("GetWeeklyTimerSetting_Out", response)
                 m_Response = response
                 If CMessageUtility.IsAck(response, m_MessageNamespace) Then
-                    ' log
-                    log("GetWeeklyTimerSetting", True)
-                    ' The success log is written before the data is stored, so a store failure
-                    ' still leaves a True entry in the log and then returns False.
                     If Not CMessageUtility.SetWeeklyTimer(response, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.WeeklyTimer) Then
                         Return False
                     End If
+                    ' log
+                    log("GetWeeklyTimerSetting", True)
                 Else
                     ' 失敗時
                     m_Fault = CMessageUtility.GetFault(response, m_MessageNamespace)

@@ -277,16 +277,14 @@ Partial Public MustInherit Class CSdkSequence
             myLogger.XmlLog("GetWeeklyTimerSetting_Out", strResponse)
             m_Response = strResponse
 
-            ' Success is logged before SetWeeklyTimer parses the reply, so a False from it can
-            ' follow a True log entry.
             If CMessageUtility.IsAck(strResponse, m_MessageNamespace) Then
                 ' Req:OK→Res:OK
 
-                log("GetWeeklyTimerSetting", True)
                 '情報を設定
                 If CMessageUtility.SetWeeklyTimer(strResponse, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.WeeklyTimer) = False Then
                     Return False
                 End If
+                log("GetWeeklyTimerSetting", True)
             Else
                 ' Req:OK→Res:NG
                 m_Fault = CMessageUtility.GetFault(strResponse, m_MessageNamespace)
