@@ -747,7 +747,7 @@ Namespace SdkLibV521.ComSequence
             ' non-ack ends the method with False, and months already sent stay written on the
             ' device.
             For y As Integer = startYear To endYear
-                For m As Integer = startMonth To endMonth
+                For m As Integer = If(y = startYear, startMonth, 1) To If(y = endYear, endMonth, 12)
 
                     'WorkingDay設定
                     permanentsettingworkingdaylistmessage = _

@@ -199,7 +199,7 @@ Namespace SdkLibV74.ComSequence
 			Dim endMonth As Integer = setting.WorkingDaySettingList.GetEndMonth()
 
 			For i As Integer = startYear To endYear
-				For n As Integer = startMonth To endMonth
+				For n As Integer = If(i = startYear, startMonth, 1) To If(i = endYear, endMonth, 12)
 					permanentSettingMessage = CMessageUtility.GetWorkingDaySettingListMessage(m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.WorkingDaySetting.WorkingDaySettingList.GetMonthlySetting(i, n), Me.m_MessageNamespace)
 					request = String.Format("<AppReqSetWorkingDaySetting>" _
 														  & "<OperatorInfo>" _

@@ -214,7 +214,7 @@ Namespace SdkLibV71.ComSequence
             ' One request is sent per year and month pair, built from the monthly setting for that
             ' pair. The first refusal stops the loop and returns False.
             For iYear As Integer = iStartYear To iEndYear
-                For iMonth As Integer = iStartMonth To iEndMonth
+                For iMonth As Integer = If(iYear = iStartYear, iStartMonth, 1) To If(iYear = iEndYear, iEndMonth, 12)
                     '>SetAgain ------------------------------------------------------------------------------------------
                     workingDaySettingMsg = CMessageUtility.GetWorkingDaySettingListMessage( _
                                m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.WorkingDaySetting.WorkingDaySettingList.GetMonthlySetting(iYear, iMonth), m_MessageNamespace)
