@@ -86,6 +86,7 @@ Namespace SdkLibV69.ComSequence
                             ' An exception skips only this entry and the loop goes on, but a
                             ' refused request (the Else branch above) stops the whole run and
                             ' returns False.
+                            log("GetAbbrPhoto", False, CResourceUtility.GetResourceMessage("Photo"))
                             Continue For
                         Finally
                             ' This runs on every exit from the inner Try, including Return False
@@ -162,6 +163,7 @@ Namespace SdkLibV69.ComSequence
                         Catch ex As Exception
                             ' As in GetAbbrPhoto, an exception skips this key only, while a
                             ' refused request ends the run with False.
+                            log("GetProgramKeySmime", False, progKey.KeyNo)
                             Continue For
                         Finally
                             If System.IO.File.Exists(attachFilePath) Then
