@@ -640,6 +640,7 @@ Namespace SdkLibV42.ComSequence
                             If Not m_Fault.detail.Result Is Nothing Then
                                 If OPENAPI_ERROR_OverInspectLogLimit.Equals(m_Fault.detail.Result.ErrorDetails) Then
                                     Dim sBATALIOK As String = "Full"
+                                    Return sBATALIOK
                                 End If
                             End If
                         End If

@@ -585,6 +585,7 @@ Namespace SdkLibV521.ComSequence
                                 If OPENAPI_ERROR_OverInspectLogLimit.Equals(m_Fault.detail.Result.ErrorDetails) Then
 
                                     Dim aa As String = "Full"
+                                    Return aa
                                 End If
                             End If
 

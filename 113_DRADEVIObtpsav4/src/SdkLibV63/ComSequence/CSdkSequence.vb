@@ -640,12 +640,13 @@ Namespace SdkLibV63.ComSequence
         ''' </summary>
         Public ReadOnly Property LogStatusString() As String
             Get
-                ' An empty m_LogStatusString yields ""; otherwise the stored status is returned
-                ' unchanged.
+                ' An empty m_LogStatusString yields "Full" when the current fault reports the audit
+                ' log limit, else ""; otherwise the stored status is returned unchanged.
                 If "".Equals(m_LogStatusString) Then
                     ' ログオーバー時にNearFullが必要な場合
                     If (m_Fault IsNot Nothing AndAlso m_Fault.detail IsNot Nothing AndAlso m_Fault.detail.Result IsNot Nothing AndAlso OPENAPI_ERROR_OverInspectLogLimit.Equals(m_Fault.detail.Result.ErrorDetails)) Then
                         Dim status As String = "Full"
+                        Return status
                     End If
                     Return ""
                 Else
