@@ -533,8 +533,8 @@ Namespace SdkLibV34.ComSequence
         ''' <remarks></remarks>
         Public ReadOnly Property LogStatusString() As String
             Get
-                ' Returns the status that GetLogStatus stored, such as "Full" or "NearFull", and
-                ' "" until it has stored one.
+                ' Returns the status that GetLogStatus stored, such as "Full" or "NearFull". Until it
+                ' has stored one, "Full" when the current fault reports the audit log limit, else "".
                 If "".Equals(m_LogStatusString) Then
                     If Me.m_Fault IsNot Nothing AndAlso _
                         Me.m_Fault.detail IsNot Nothing AndAlso _
@@ -544,6 +544,7 @@ Namespace SdkLibV34.ComSequence
 
                         '	ログが一杯のため実行できないという返しをFault情報から読み込む
                         Dim sStatus As String = "Full"
+                        Return sStatus
 
                     End If
 
@@ -942,7 +943,7 @@ Namespace SdkLibV34.ComSequence
 
                 ' An ack without a lock key counts as a failure.
                 If m_LockKey Is Nothing OrElse "".Equals(m_LockKey) Then
-                    log("EnterDeviceLock", False, m_Fault.detail.Result.ErrorDetails)
+                    log("EnterDeviceLock", False)
                     Return False
                 End If
 
