@@ -379,7 +379,7 @@ Namespace SdkLibV54.ComSequence
                 End If
                 ' An ACK without a lock key is treated as a failed lock.
                 If m_LockKey Is Nothing OrElse m_LockKey.Equals("") Then
-                    log("EnterDeviceLock", False, m_Fault.detail.Result.ErrorDetails)
+                    log("EnterDeviceLock", False)
                     Return False
                 End If
 

@@ -533,7 +533,7 @@ Partial Public MustInherit Class CSdkSequence
                 Return False
             End If
             If m_LockKey Is Nothing OrElse "".Equals(m_LockKey) Then
-                log("EnterDeviceLock", False, m_Fault.detail.Result.ErrorDetails)
+                log("EnterDeviceLock", False)
                 Return False
             End If
             log("EnterDeviceLock", True)

@@ -637,7 +637,7 @@ Namespace SdkLibV67.ComSequence
 
                 ' An ACK that carries no lock key counts as a failed lock.
                 If (m_LockKey Is Nothing) OrElse ("".Equals(m_LockKey)) Then
-                    log("EnterDeviceLock", False, m_Fault.detail.Result.ErrorDetails)
+                    log("EnterDeviceLock", False)
                     Return False
                 End If
 
