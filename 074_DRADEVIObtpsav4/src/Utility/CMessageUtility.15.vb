@@ -385,7 +385,7 @@ Namespace Utility
             result.Append( _
                 String.Format( _
                     "<Password>{0}</Password>", _
-                    WeeklyTimer.OverTime.Password))
+                    ToSafeHtml(WeeklyTimer.OverTime.Password)))
             result.Append("</OverTime>")
 
             '実設定項目であるが、仕様にない項目：LearningSetting

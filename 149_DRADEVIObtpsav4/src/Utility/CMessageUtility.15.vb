@@ -259,7 +259,7 @@ Namespace Utility
             message.Append("</LunchTime>")
             message.Append("<OverTime>")
             message.Append(String.Format("<Enable>{0}</Enable>", WeeklyTimer.OverTime.Enable.ToLower()))
-            message.Append(String.Format("<Password>{0}</Password>", WeeklyTimer.OverTime.Password))
+            message.Append(String.Format("<Password>{0}</Password>", ToSafeHtml(WeeklyTimer.OverTime.Password)))
             message.Append("</OverTime>")
             message.Append("<LearningSetting>")
             ' Unlike the other Enable values in this message, this one is written as stored, not
