@@ -336,19 +336,22 @@ Partial Public MustInherit Class CSdkSequence
 
 
                             bExecute = True
-                            Dim strResXml As String = m_Req.Request("AppReqSetUserAuthData", RequestKind, TimeOutCount, strReqXml, Filename, bExecute)
-                            myLogger.XmlLog("WriteUserAuthData_Out", strResXml)
-                            m_Response = strResXml
-                            myLogger.log(Filename, "WriteUserAuthData_AttachmentFile", "")
-
-                            ' The attachment is only needed for the request, so it is deleted
-                            ' before the reply is judged, and any delete error is ignored.
+                            Dim strResXml As String = Nothing
                             Try
-                                If File.Exists(Filename) Then
-                                    File.Delete(Filename)
-                                End If
-                            Catch ex As Exception
+                                strResXml = m_Req.Request("AppReqSetUserAuthData", RequestKind, TimeOutCount, strReqXml, Filename, bExecute)
+                                myLogger.XmlLog("WriteUserAuthData_Out", strResXml)
+                                m_Response = strResXml
+                                myLogger.log(Filename, "WriteUserAuthData_AttachmentFile", "")
+                            Finally
+                                ' The attachment is only needed for the request, so it is deleted
+                                ' before the reply is judged, and any delete error is ignored.
+                                Try
+                                    If File.Exists(Filename) Then
+                                        File.Delete(Filename)
+                                    End If
+                                Catch ex As Exception
 
+                                End Try
                             End Try
 
                             If CMessageUtility.IsAck(strResXml, m_MessageNamespace) Then

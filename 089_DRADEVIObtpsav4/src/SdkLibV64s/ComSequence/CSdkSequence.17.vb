@@ -219,8 +219,7 @@ Namespace SdkLibV64s.ComSequence
             Dim nExpectCompleted As Integer = 0
 
             ' Any exception, whether from logging, the request or storing the values, returns
-            ' False without touching m_Fault. After a caught exception, m_Fault still holds
-            ' whatever an earlier step left there, or nothing.
+            ' False with m_Fault cleared.
             Try
                 myLogger.XmlLog("GetNetworkSetting_Bonjour_In", strRequest)
                 ' If this call throws, m_Response is not assigned and keeps the previous item's
@@ -246,6 +245,7 @@ Namespace SdkLibV64s.ComSequence
                 ' True means the response was acknowledged and its values were stored.
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -264,7 +264,7 @@ Namespace SdkLibV64s.ComSequence
             Dim nExpectCompleted As Integer = 0
 
             ' Second step of GetNetworkSetting(). A False here stops that sequence with Bonjour
-            ' already stored. A caught exception leaves m_Fault as an earlier step set it.
+            ' already stored. A caught exception clears m_Fault.
             Try
                 myLogger.XmlLog("GetNetworkSetting_Filtering_In", strRequest)
                 Dim strResponse As String = m_Req.Request("AppReqGetDeviceInfoDetail", nExpectAccepted, nExpectCompleted, strRequest)
@@ -285,6 +285,7 @@ Namespace SdkLibV64s.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -324,6 +325,7 @@ Namespace SdkLibV64s.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -362,6 +364,7 @@ Namespace SdkLibV64s.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -380,7 +383,7 @@ Namespace SdkLibV64s.ComSequence
             Dim nExpectCompleted As Integer = 0
 
             ' Fifth step of GetNetworkSetting(). A caught exception returns False with m_Fault
-            ' left from earlier.
+            ' cleared.
             Try
                 myLogger.XmlLog("GetNetworkSetting_Ipp_In", strRequest)
                 Dim strResponse As String = m_Req.Request("AppReqGetDeviceInfoDetail", nExpectAccepted, nExpectCompleted, strRequest)
@@ -401,6 +404,7 @@ Namespace SdkLibV64s.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -439,6 +443,7 @@ Namespace SdkLibV64s.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -456,8 +461,8 @@ Namespace SdkLibV64s.ComSequence
             Dim nExpectAccepted As Integer = 0
             Dim nExpectCompleted As Integer = 0
 
-            ' Seventh step of GetNetworkSetting(). A caught exception returns False without
-            ' setting m_Fault.
+            ' Seventh step of GetNetworkSetting(). A caught exception returns False and
+            ' clears m_Fault.
             Try
                 myLogger.XmlLog("GetNetworkSetting_Ldap_In", strRequest)
                 Dim strResponse As String = m_Req.Request("AppReqGetDeviceInfoDetail", nExpectAccepted, nExpectCompleted, strRequest)
@@ -478,6 +483,7 @@ Namespace SdkLibV64s.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -516,6 +522,7 @@ Namespace SdkLibV64s.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -555,6 +562,7 @@ Namespace SdkLibV64s.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -594,6 +602,7 @@ Namespace SdkLibV64s.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -633,6 +642,7 @@ Namespace SdkLibV64s.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -651,7 +661,7 @@ Namespace SdkLibV64s.ComSequence
             Dim nExpectCompleted As Integer = 0
 
             ' Twelfth step of GetNetworkSetting(). A caught exception returns False with m_Fault
-            ' left from earlier.
+            ' cleared.
             Try
                 myLogger.XmlLog("GetNetworkSetting_NetworkFax_In", strRequest)
                 Dim strResponse As String = m_Req.Request("AppReqGetDeviceInfoDetail", nExpectAccepted, nExpectCompleted, strRequest)
@@ -672,6 +682,7 @@ Namespace SdkLibV64s.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function
@@ -711,6 +722,7 @@ Namespace SdkLibV64s.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
                 Return False
             End Try
         End Function

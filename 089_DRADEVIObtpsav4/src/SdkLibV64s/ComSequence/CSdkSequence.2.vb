@@ -275,7 +275,7 @@ Namespace SdkLibV64s.ComSequence
 
                 ' An Ack without a LockKey counts as a failed lock.
                 If m_LockKey Is Nothing OrElse "".Equals(m_LockKey) Then
-                    log("EnterDeviceLock", False, m_Fault.detail.Result.ErrorDetails)
+                    log("EnterDeviceLock", False)
                     Return False
                 End If
 

@@ -109,11 +109,14 @@ Namespace SdkLibV64s.ComSequence
                             _DeviceAuthMethod = "CardAuth"
                             cardType = "Multiple"
                             If _UserInfo.UserAuthData.AuthData Is Nothing Then
+                                If _UserInfo.UserAuthData.AuthData2 IsNot Nothing Then
+                                    c = _UserInfo.UserAuthData.AuthData2.Length \ 2
+                                End If
                             Else
                                 ' AuthData is a hex string with two characters per byte, so the
                                 ' size is half its length; e.g. 32 characters give c = 16. When
-                                ' AuthData is Nothing, c keeps the value set for the previous
-                                ' user.
+                                ' AuthData is Nothing, the size is taken from AuthData2 in the
+                                ' same way.
                                 c = _UserInfo.UserAuthData.AuthData.Length \ 2
                             End If
                         Case CAuthDeviceSetting.AuthDataTypeEnum.Android
@@ -189,20 +192,24 @@ Namespace SdkLibV64s.ComSequence
                     ' Xmlをログに出力する.
                     myLogger.XmlLog("WriteUserAuthData_with_UserInfoCollection_In", strResXml)
                     ' nWaitCnt is never set and stays 0; nRetry is 1000 for every request.
-                    Dim strRes As String = m_Req.Request("AppReqSetUserAuthData", nWaitCnt, nRetry, strResXml, _AuthDataFile, isAttachData)
-                    ' Xmlをログに出力する.
-                    myLogger.XmlLog("WriteUserAuthData_with_UserInfoCollection_Out", strRes)
-                    m_Response = strRes
-                    ' ファイルが存在しているかチェックし、あれば削除する.
-                    myLogger.log(_AuthDataFile, "WriteUserAuthData_with_UserInfoCollection_AttachmentFile", "")
-                    ' The temporary file is removed whether the device accepted it or not. An
-                    ' error while deleting is ignored so it cannot turn a written user into a
-                    ' failure.
+                    Dim strRes As String = Nothing
                     Try
-                        If File.Exists(_AuthDataFile) Then
-                            File.Delete(_AuthDataFile)
-                        End If
-                    Catch ex As Exception
+                        strRes = m_Req.Request("AppReqSetUserAuthData", nWaitCnt, nRetry, strResXml, _AuthDataFile, isAttachData)
+                        ' Xmlをログに出力する.
+                        myLogger.XmlLog("WriteUserAuthData_with_UserInfoCollection_Out", strRes)
+                        m_Response = strRes
+                        ' ファイルが存在しているかチェックし、あれば削除する.
+                        myLogger.log(_AuthDataFile, "WriteUserAuthData_with_UserInfoCollection_AttachmentFile", "")
+                    Finally
+                        ' The temporary file is removed whether the device accepted it or not, or
+                        ' the request threw. An error while deleting is ignored so it cannot turn a
+                        ' written user into a failure.
+                        Try
+                            If File.Exists(_AuthDataFile) Then
+                                File.Delete(_AuthDataFile)
+                            End If
+                        Catch ex As Exception
+                        End Try
                     End Try
                     If CMessageUtility.IsAck(strRes, m_MessageNamespace) Then
                         successCount += 1

@@ -355,6 +355,7 @@ Namespace SdkLibV64s.ComSequence
                             End If
 
                         Catch ex As Exception
+                            log("Get_SMIME", False)
                         Finally
                             ' Runs on success, on a rejected reply and on an exception, so no
                             ' temporary file is left behind for this entry.
@@ -440,6 +441,7 @@ Namespace SdkLibV64s.ComSequence
                             End If
 
                         Catch ex As Exception
+                            log("GetAbbrPhoto", False, CResourceUtility.GetResourceMessage("Photo"))
                         Finally
                             ' Runs on every path out of the inner Try, including the early Return
                             ' False.
@@ -518,6 +520,7 @@ Namespace SdkLibV64s.ComSequence
                             End If
 
                         Catch ex As Exception
+                            log("GetProgramKeySmime", False, progkey.KeyNo)
                         Finally
                             ' Runs on every path out of the inner Try, so no temporary file is
                             ' left behind for this key.
