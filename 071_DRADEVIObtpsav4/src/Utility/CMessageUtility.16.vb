@@ -59,15 +59,11 @@ Namespace Utility
             Dim FunctionBitStatus As Device.AdminInfo.EnableFunctionInfo.CFunctionBitStatus
             For Each Node In xmlDoc.SelectNodes("//FunctionBitStatus")
                 FunctionBitStatus = New Device.AdminInfo.EnableFunctionInfo.CFunctionBitStatus()
-                ' Both XPath queries start with //, so they search the whole document rather than
-                ' this node, and Item(intCount) takes the intCount-th match in document order. For
-                ' example, the third FunctionBitStatus (intCount = 2) reads the third FunctionCode
-                ' text in the document. This pairing holds only while every FunctionBitStatus has
-                ' exactly one FunctionCode and one WaitReboot with text. Otherwise Item returns
-                ' Nothing, and the .Value access throws out of this method, because there is no
-                ' Try here.
-                FunctionBitStatus.FunctionCode = Node.SelectNodes("//FunctionBitStatus/FunctionCode/text()").Item(intCount).Value
-                FunctionBitStatus.WaitReboot = Node.SelectNodes("//FunctionBitStatus/WaitReboot/text()").Item(intCount).Value
+                ' Both values are read from this FunctionBitStatus only. One without a FunctionCode
+                ' or WaitReboot text makes the .Value access throw out of this method, because
+                ' there is no Try here.
+                FunctionBitStatus.FunctionCode = Node.SelectSingleNode("FunctionCode/text()").Value
+                FunctionBitStatus.WaitReboot = Node.SelectSingleNode("WaitReboot/text()").Value
 
                 EnableFunctionInfo.FunctionBitStatus = FunctionBitStatus.Copy()
                 intCount += 1

@@ -117,17 +117,11 @@ Namespace Utility
 
                 For Each xmlNode In xmlNodeList
                     objTotalCounterInfo = New DRADEVIO.bt.psa.v4.DataObjectV422.Device.AdminInfo.Counter.Parameter.CTotalCounterInfo
-                    ' The path starts with "//", so it searches the whole document rather than
-                    ' this node and returns every TotalCounter Type text; iLoopCnt picks the one
-                    ' at the same position as the current node. For the third TotalCounter
-                    ' (iLoopCnt = 2) this reads the third Type text in the document, so each
-                    ' TotalCounter must carry exactly one Type and one Count or values shift onto
-                    ' the wrong entry.
-                    objTotalCounterInfo.Type = xmlNode.SelectNodes("//TotalCounter/Type/text()", namespaceMgr).Item(iLoopCnt).Value
-                    ' With fewer Count texts than TotalCounter nodes, Item returns Nothing and
-                    ' .Value throws; the method then returns False with the list holding only the
-                    ' entries added so far.
-                    objTotalCounterInfo.Count = xmlNode.SelectNodes("//TotalCounter/Count/text()", namespaceMgr).Item(iLoopCnt).Value
+                    ' Type and Count are read from this TotalCounter only.
+                    objTotalCounterInfo.Type = xmlNode.SelectSingleNode("Type/text()", namespaceMgr).Value
+                    ' A TotalCounter without a Count text makes .Value throw; the method then
+                    ' returns False with the list holding only the entries added so far.
+                    objTotalCounterInfo.Count = xmlNode.SelectSingleNode("Count/text()", namespaceMgr).Value
                     CounterInfo.TotalCounterInfoList.Add(objTotalCounterInfo)
                     iLoopCnt = iLoopCnt + 1
                 Next
@@ -150,8 +144,8 @@ Namespace Utility
 
                 For Each xmlNode In xmlNodeList
                     objCopyCounterInfo = New DRADEVIO.bt.psa.v4.DataObjectV422.Device.AdminInfo.Counter.Parameter.CCopyCounterInfo
-                    objCopyCounterInfo.Type = xmlNode.SelectNodes("//CopyCounter/Type/text()", namespaceMgr).Item(iLoopCnt).Value
-                    objCopyCounterInfo.Count = xmlNode.SelectNodes("//CopyCounter/Count/text()", namespaceMgr).Item(iLoopCnt).Value
+                    objCopyCounterInfo.Type = xmlNode.SelectSingleNode("Type/text()", namespaceMgr).Value
+                    objCopyCounterInfo.Count = xmlNode.SelectSingleNode("Count/text()", namespaceMgr).Value
                     CounterInfo.CopyCounterInfoList.Add(objCopyCounterInfo)
                     iLoopCnt = iLoopCnt + 1
                 Next
@@ -172,8 +166,8 @@ Namespace Utility
 
                 For Each xmlNode In xmlNodeList
                     objPrintCounterInfo = New DRADEVIO.bt.psa.v4.DataObjectV422.Device.AdminInfo.Counter.Parameter.CPrintCounterInfo
-                    objPrintCounterInfo.Type = xmlNode.SelectNodes("//PrintCounter/Type/text()", namespaceMgr).Item(iLoopCnt).Value
-                    objPrintCounterInfo.Count = xmlNode.SelectNodes("//PrintCounter/Count/text()", namespaceMgr).Item(iLoopCnt).Value
+                    objPrintCounterInfo.Type = xmlNode.SelectSingleNode("Type/text()", namespaceMgr).Value
+                    objPrintCounterInfo.Count = xmlNode.SelectSingleNode("Count/text()", namespaceMgr).Value
                     CounterInfo.PrintCounterInfoList.Add(objPrintCounterInfo)
                     iLoopCnt = iLoopCnt + 1
                 Next
@@ -194,8 +188,8 @@ Namespace Utility
 
                 For Each xmlNode In xmlNodeList
                     objScanFaxCounterInfo = New DRADEVIO.bt.psa.v4.DataObjectV422.Device.AdminInfo.Counter.Parameter.CScanFaxCounterInfo
-                    objScanFaxCounterInfo.Type = xmlNode.SelectNodes("//ScanFaxCounter/Type/text()", namespaceMgr).Item(iLoopCnt).Value
-                    objScanFaxCounterInfo.Count = xmlNode.SelectNodes("//ScanFaxCounter/Count/text()", namespaceMgr).Item(iLoopCnt).Value
+                    objScanFaxCounterInfo.Type = xmlNode.SelectSingleNode("Type/text()", namespaceMgr).Value
+                    objScanFaxCounterInfo.Count = xmlNode.SelectSingleNode("Count/text()", namespaceMgr).Value
                     CounterInfo.ScanFaxCounterInfoList.Add(objScanFaxCounterInfo)
                     iLoopCnt = iLoopCnt + 1
                 Next
@@ -234,14 +228,11 @@ Namespace Utility
                 For Each xmlNode In xmlNodeList
                     objCounterInfo = New DRADEVIO.bt.psa.v4.DataObjectV422.Device.AdminInfo.Counter.Parameter.CBySizeCounterInfo
 
-                    ' This uses the same document-wide lookup by position as the total counters.
-                    ' The n-th BySizeCounterInfo takes the n-th PaperType, Index, Count and
-                    ' SizeCode text, so one missing field in an earlier entry shifts every later
-                    ' one or throws.
-                    objCounterInfo.PaperType = xmlNode.SelectNodes("//BySizeCounterInfo/PaperType/text()", namespaceMgr).Item(iLoopCnt).Value
-                    objCounterInfo.Index = xmlNode.SelectNodes("//BySizeCounterInfo/Index/text()", namespaceMgr).Item(iLoopCnt).Value
-                    objCounterInfo.Count = xmlNode.SelectNodes("//BySizeCounterInfo/Count/text()", namespaceMgr).Item(iLoopCnt).Value
-                    objCounterInfo.SizeCode = xmlNode.SelectNodes("//BySizeCounterInfo/SizeCode/text()", namespaceMgr).Item(iLoopCnt).Value
+                    ' As for the total counters, each field is read from this entry only.
+                    objCounterInfo.PaperType = xmlNode.SelectSingleNode("PaperType/text()", namespaceMgr).Value
+                    objCounterInfo.Index = xmlNode.SelectSingleNode("Index/text()", namespaceMgr).Value
+                    objCounterInfo.Count = xmlNode.SelectSingleNode("Count/text()", namespaceMgr).Value
+                    objCounterInfo.SizeCode = xmlNode.SelectSingleNode("SizeCode/text()", namespaceMgr).Value
 
                     CounterInfo.DetailCounterInfo.BySizeCounterInfoList.Add(objCounterInfo)
                     iLoopCnt = iLoopCnt + 1
@@ -286,20 +277,18 @@ Namespace Utility
                 For Each xmlNode In xmlNodeList
                     objConsumableInfo = New DRADEVIO.bt.psa.v4.DataObjectV422.Device.AdminInfo.Comsumable.CConsumable
 
-                    ' Each field is taken by position from a document-wide list, as in the counter
-                    ' methods, so a Consumable lacking a Color moves later colors onto earlier
-                    ' entries.
-                    objConsumableInfo.Color = isNullStr(xmlNode.SelectNodes("//Consumable/Color/text()", namespaceMgr).Item(iLoopCnt))
-                    objConsumableInfo.Name = isNullStr(xmlNode.SelectNodes("//Consumable/Name/text()", namespaceMgr).Item(iLoopCnt))
-                    objConsumableInfo.Type = isNullStr(xmlNode.SelectNodes("//Consumable/Type/text()", namespaceMgr).Item(iLoopCnt))
-                    objConsumableInfo.CurrentLevel.LevelPer = isNullStr(xmlNode.SelectNodes("//Consumable/CurrentLevel/LevelPer/text()", namespaceMgr).Item(iLoopCnt))
-                    objConsumableInfo.CurrentLevel.LevelState = isNullStr(xmlNode.SelectNodes("//Consumable/CurrentLevel/LevelState/text()", namespaceMgr).Item(iLoopCnt))
-                    objConsumableInfo.StartDate.Year = isNullStr(xmlNode.SelectNodes("//Consumable/StartDate/Year/text()", namespaceMgr).Item(iLoopCnt))
-                    objConsumableInfo.StartDate.Month = isNullStr(xmlNode.SelectNodes("//Consumable/StartDate/Month/text()", namespaceMgr).Item(iLoopCnt))
-                    objConsumableInfo.StartDate.Day = isNullStr(xmlNode.SelectNodes("//Consumable/StartDate/Day/text()", namespaceMgr).Item(iLoopCnt))
-                    objConsumableInfo.EndForecast.Year = isNullStr(xmlNode.SelectNodes("//Consumable/EndForecast/Year/text()", namespaceMgr).Item(iLoopCnt))
-                    objConsumableInfo.EndForecast.Month = isNullStr(xmlNode.SelectNodes("//Consumable/EndForecast/Month/text()", namespaceMgr).Item(iLoopCnt))
-                    objConsumableInfo.EndForecast.Day = isNullStr(xmlNode.SelectNodes("//Consumable/EndForecast/Day/text()", namespaceMgr).Item(iLoopCnt))
+                    ' Each field is read from this Consumable only, as in the counter methods.
+                    objConsumableInfo.Color = isNullStr(xmlNode.SelectSingleNode("Color/text()", namespaceMgr))
+                    objConsumableInfo.Name = isNullStr(xmlNode.SelectSingleNode("Name/text()", namespaceMgr))
+                    objConsumableInfo.Type = isNullStr(xmlNode.SelectSingleNode("Type/text()", namespaceMgr))
+                    objConsumableInfo.CurrentLevel.LevelPer = isNullStr(xmlNode.SelectSingleNode("CurrentLevel/LevelPer/text()", namespaceMgr))
+                    objConsumableInfo.CurrentLevel.LevelState = isNullStr(xmlNode.SelectSingleNode("CurrentLevel/LevelState/text()", namespaceMgr))
+                    objConsumableInfo.StartDate.Year = isNullStr(xmlNode.SelectSingleNode("StartDate/Year/text()", namespaceMgr))
+                    objConsumableInfo.StartDate.Month = isNullStr(xmlNode.SelectSingleNode("StartDate/Month/text()", namespaceMgr))
+                    objConsumableInfo.StartDate.Day = isNullStr(xmlNode.SelectSingleNode("StartDate/Day/text()", namespaceMgr))
+                    objConsumableInfo.EndForecast.Year = isNullStr(xmlNode.SelectSingleNode("EndForecast/Year/text()", namespaceMgr))
+                    objConsumableInfo.EndForecast.Month = isNullStr(xmlNode.SelectSingleNode("EndForecast/Month/text()", namespaceMgr))
+                    objConsumableInfo.EndForecast.Day = isNullStr(xmlNode.SelectSingleNode("EndForecast/Day/text()", namespaceMgr))
                     ConsumableList.Add(objConsumableInfo.Copy())
                     iLoopCnt = iLoopCnt + 1
                 Next
