@@ -40,7 +40,7 @@ Namespace SdkLibV422.ExecutableTask
                 RaiseEvent NextProgress(10)
 
                 m_targetDevice = ComSequence.CLocalFileConctol.LoadLocalFile(m_DataFolder, m_DeviceManagementInfo, m_CryptoKey)
-                m_targetDevice.SysObjectId = m_DeviceManagementInfo.SysObjectId
+                If m_targetDevice IsNot Nothing Then m_targetDevice.SysObjectId = m_DeviceManagementInfo.SysObjectId
                 If m_DeviceManagementInfo.IsLocalFileManagement Then
                     ' A local copy missing here is a failure, because local-file management has no
                     ' device to fall back on.
@@ -146,11 +146,13 @@ Namespace SdkLibV422.ExecutableTask
                         ' paused. Every exit from the dialog must call progressResume.
                         If fCommunicationSetting.ShowDialog(m_Parent) = System.Windows.Forms.DialogResult.Cancel Then
                             progressResume()
+                            fCommunicationSetting.Dispose()
                             LastError = ComSequence.CSdkSequence.ESDKLIBERROR.USER_CANCEL
                             Return False
                         Else
                             progressResume()
                             m_DeviceManagementInfo = fCommunicationSetting.DeviceManagementInfoData
+                            fCommunicationSetting.Dispose()
                             If Not Connect(m_DeviceManagementInfo) Then
                                 LastError = ComSequence.CSdkSequence.ESDKLIBERROR.CONNECT
                                 Return False
@@ -180,6 +182,7 @@ Namespace SdkLibV422.ExecutableTask
                         m_DeviceManagementInfo.OpenApiInfo.ConfirmedSsl = True
                     Else
                         progressResume()
+                        fSSLWarning.Dispose()
                         LastError = ComSequence.CSdkSequence.ESDKLIBERROR.USER_CANCEL
                         Return False
                     End If
@@ -197,10 +200,12 @@ Namespace SdkLibV422.ExecutableTask
                     fSSLNone.ModelName = m_DeviceManagementInfo.ModelName
                     If Not fSSLNone.ShowDialog(m_Parent) = System.Windows.Forms.DialogResult.OK Then
                         progressResume()
+                        fSSLNone.Dispose()
                         LastError = ComSequence.CSdkSequence.ESDKLIBERROR.USER_CANCEL
                         Return False
                     Else
                         progressResume()
+                        fSSLNone.Dispose()
                     End If
                 End If
 
@@ -224,10 +229,12 @@ Namespace SdkLibV422.ExecutableTask
                     progressSuspend()
                     If AdminPasswordInputView.ShowDialog(m_Parent) = System.Windows.Forms.DialogResult.Cancel Then
                         progressResume()
+                        AdminPasswordInputView.Dispose()
                         LastError = ComSequence.CSdkSequence.ESDKLIBERROR.USER_CANCEL
                         Return False
                     Else
                         m_DeviceManagementInfo = AdminPasswordInputView.DeviceManagementInfo()
+                        AdminPasswordInputView.Dispose()
                         progressResume()
                     End If
                 Next
@@ -295,10 +302,11 @@ Namespace SdkLibV422.ExecutableTask
                     End If
                 End If
 
-                ' Any exception is swallowed by the empty Catch, and the Function then returns the
-                ' Boolean default, False.
+                ' Any exception is reported as Another by the Catch, and the Function then returns
+                ' the Boolean default, False.
                 Return True
             Catch ex As Exception
+                m_ErrorCode = IExecutableTask.EErrorCode.Another
             Finally
                 Try
                     RaiseEvent NextProgress(100)
