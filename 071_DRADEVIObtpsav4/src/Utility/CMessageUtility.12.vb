@@ -523,7 +523,7 @@ Namespace Utility
 
             sbMessage.Append("<OverTime>")
             sbMessage.Append(String.Format("<Enable>{0}</Enable>", WeeklyTimer.OverTime.Enable.ToLower))
-            sbMessage.Append(String.Format("<Password>{0}</Password>", WeeklyTimer.OverTime.Password))
+            sbMessage.Append(String.Format("<Password>{0}</Password>", ToSafeHtml(WeeklyTimer.OverTime.Password)))
             sbMessage.Append("</OverTime>")
 
             sbMessage.Append("</WeeklyTimer>")
