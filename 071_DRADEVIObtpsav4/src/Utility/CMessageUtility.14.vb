@@ -800,8 +800,7 @@ Namespace Utility
                 '電子証明書設定対象の情報はIDのみの為、それ以外の情報は設定しない
                 '対象のDOインスタンスをXmlへシリアライズ
                 Dim result As String
-                ' CN is set to Nothing on tmpTargetCopy.Smime itself, not on a copy. The caller's object
-                ' keeps CN as Nothing after this call.
+                ' CN is set to Nothing on a copy, so the caller's object keeps its CN value.
                 result = CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.Smime, GetType(CSmimeSetting), MessageNamespace)
 
                 Return result
