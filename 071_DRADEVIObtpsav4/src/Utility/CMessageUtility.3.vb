@@ -688,12 +688,9 @@ Namespace Utility
             .DNSServerList = New Network.Parameter.CDNSServerList
             For Each XmlNodeIpv4 As XmlNode In nodeList
               DnsServer = New Network.Parameter.CDnsServer
-              ' Because the path begins with //, it is evaluated from the document root, not from
-              ' XmlNodeIpv4. Item(list) then picks the entry at the running position. Example: on
-              ' the second Server, list is 1 and Item(1) is the second Index text in the whole
-              ' document.
-              DnsServer.Index = isNullStr(XmlNodeIpv4.SelectNodes("//Server/Index/text()", xmlNs).Item(list))
-              DnsServer.IpAddress = isNullStr(XmlNodeIpv4.SelectNodes("//Server/IpAddress/text()", xmlNs).Item(list))
+              ' The paths are relative, so each value is read from this Server element only.
+              DnsServer.Index = isNullStr(XmlNodeIpv4.SelectSingleNode("Index/text()", xmlNs))
+              DnsServer.IpAddress = isNullStr(XmlNodeIpv4.SelectSingleNode("IpAddress/text()", xmlNs))
               ' Priority is assigned only when that text node exists. Otherwise the new CDnsServer
               ' keeps whatever default it has.
               If XmlNodeIpv4.SelectSingleNode("Priority/text()", xmlNs) IsNot Nothing Then
