@@ -153,7 +153,7 @@ Namespace SdkLibV64.ComSequence
       m_AfterDeviceData = m_targetDevice.DeviceData.Copy()
 
       LastError = ESDKLIBERROR.NO_ERROR
-      m_DeviceManagementInfo = m_DeviceManagementInfo
+      Me.m_DeviceManagementInfo = m_DeviceManagementInfo
       RaiseEvent NextProgress(20)
       Dim bConnect As Boolean = False
       Dim bLogin As Boolean = False
@@ -211,8 +211,10 @@ Namespace SdkLibV64.ComSequence
         ' Execute.
         If auditLogStatus = EAuditLogStatus.Full Then
           Dim oMessage As New Gui.Utility.CMessageBox
-          Me.progressResume()
+          Me.progressSuspend()
           Gui.Utility.CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
+          Me.progressResume()
+          LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
           Return False
         ElseIf auditLogStatus = EAuditLogStatus.NearFull Then
           Dim oMessage As New Gui.Utility.CMessageBox
@@ -241,7 +243,7 @@ Namespace SdkLibV64.ComSequence
         ' Routes the base class's NowExcutingStatus event to OnNextDevice, so its status text is
         ' raised as NextDevice. The event and the method are looked up by name at run time.
         ' Renaming either breaks this without a compile error.
-        System.Reflection.IntrospectionExtensions.GetTypeInfo(Me.GetType()).GetDeclaredEvent("NowExcutingStatus").AddEventHandler(Me, [Delegate].CreateDelegate(System.Reflection.IntrospectionExtensions.GetTypeInfo(GetType(CSdkSequence)).GetDeclaredEvent("NowExcutingStatus").EventHandlerType,
+        System.Reflection.IntrospectionExtensions.GetTypeInfo(GetType(CSdkSequence)).GetDeclaredEvent("NowExcutingStatus").AddEventHandler(Me, [Delegate].CreateDelegate(System.Reflection.IntrospectionExtensions.GetTypeInfo(GetType(CSdkSequence)).GetDeclaredEvent("NowExcutingStatus").EventHandlerType,
     Me, System.Reflection.IntrospectionExtensions.GetTypeInfo(GetType(CDetailInfoWriteSequence)).GetDeclaredMethod("OnNextDevice")))
         RaiseEvent NextProgress(50)
 
@@ -1780,7 +1782,7 @@ Namespace SdkLibV64.ComSequence
         oRegistPublicUserSetting = Converter.CAuthDataUtility.CreateRegistPublicUserSetting(m_targetDevice)
         oRegistTrackList = Converter.CAuthDataUtility.CreateRegistTrackListForPackage(m_targetDevice)
         oAppendUserList = Converter.CAuthDataUtility.CreateAppendUserList(m_targetDevice)
-        If bolIsBioMetric Then
+        If bolIsBioMetric AndAlso m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.BiometricAuthSetting.BiometricAuthDeviceType.ToUpper.Equals("Au102".ToUpper) Then
           oRegistBioAuthUserList = Converter.CAuthDataUtility.CreateBiometricRegiserUserList_Au102(m_targetDevice.DeviceDataB02.Authentication.UserCollection, oRegistUserList)
           oDeleteBioAuthUserList = Converter.CAuthDataUtility.CreateBiometricDeleteUserList_Au102(m_targetDevice.DeviceDataB02.Authentication.UserCollection, oRegistUserList)
         End If
