@@ -145,6 +145,7 @@ Namespace SdkLibV64.ComSequence
                                 errorDetails = m_Fault.detail.Result.ErrorDetails
                             End If
                             log("RegistProgramKey", False, progKeyObject.Name)
+                            Return False
                         End If
                     End If
                 Next
