@@ -87,6 +87,11 @@ Namespace SdkLibV64.Converter
                     Else
                         _afterUserInfo = userInfo.Copy()
                         _beforeUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(userInfo.AuthUserSetting.AuthNo))
+                        If _beforeUserInfo Is Nothing Then
+                            destUserList.Add(userInfo.Copy)
+                            Continue For
+                        End If
+                        _beforeUserInfo = _beforeUserInfo.Copy()
 
                         _afterUserInfo.AuthUserSetting.CardAuthData = ""
                         _beforeUserInfo.AuthUserSetting.CardAuthData = ""
@@ -697,9 +702,10 @@ EndProcess:
                     trackInfo.TrackSetting.TrackID = "0"
                 Else
                     ' The empty cases are intended. A VB Case with no body just leaves the Select,
-                    ' so these four flags go on to the Remove below. Any other flag, such as Add
-                    ' or Delete, skips it, and its TrackID goes back to the free pool.
+                    ' so these five flags go on to the Remove below. Any other flag, such as
+                    ' Delete, skips it, and its TrackID goes back to the free pool.
                     Select Case trackInfo.EditFlag
+                        Case CEnumDefine.EEditFlag.Appended
                         Case CEnumDefine.EEditFlag.Registered                  '変更なし(ID番号割り当て済み)
                         Case CEnumDefine.EEditFlag.Modified            'もともと認証情報のないユーザーが認証情報登録後に変更された。(ID番号割り当て済み)
                         Case CEnumDefine.EEditFlag.Registered '復元先にアクセス権無し(ID番号割り当て済み)
@@ -842,6 +848,11 @@ EndProcess:
                     Else
                         afterUserInfo = userInfo.Copy()
                         beforeUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(userInfo.AuthUserSetting.AuthNo))
+                        If beforeUserInfo Is Nothing Then
+                            destUserList.Add(userInfo.Copy)
+                            Continue For
+                        End If
+                        beforeUserInfo = beforeUserInfo.Copy()
 
                         afterUserInfo.AuthUserSetting.CardAuthData = ""
                         beforeUserInfo.AuthUserSetting.CardAuthData = ""
