@@ -142,10 +142,10 @@ Namespace V41toV63.UserAuth
                         .IsEnableAddressManualInput = source.PublicUserSetting.FunctionLimit.IsEnableAddressManualInput
                         .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
                         '★追加 Function Limit V41
-                        .IsEnableAuthDevice = source.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice
-                        .IsEnableMobilePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint
-                        .IsEnableUsbRead = source.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead
-                        .IsEnableWebBrowser = source.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser
+                        .IsEnableAuthDevice = source.PublicUserSetting.FunctionLimit.IsEnableAuthDevice
+                        .IsEnableMobilePrint = source.PublicUserSetting.FunctionLimit.IsEnableMobilePrint
+                        .IsEnableUsbRead = source.PublicUserSetting.FunctionLimit.IsEnableUsbRead
+                        .IsEnableWebBrowser = source.PublicUserSetting.FunctionLimit.IsEnableWebBrowser
                         ' For print, print-send and copy, the rule is: color allowed gives "All",
                         ' otherwise black-and-white allowed gives "BlackOnly". If the function is
                         ' on but neither print flag is set, the string is not assigned and keeps

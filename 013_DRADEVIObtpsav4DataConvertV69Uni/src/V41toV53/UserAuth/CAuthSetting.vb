@@ -124,10 +124,10 @@ Public Class CAuthSetting
                     .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
                     .IsEnableAddressManualInput = source.PublicUserSetting.FunctionLimit.IsEnableAddressManualInput
                     .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
-                    .IsEnableAuthDevice = source.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice
-                    .IsEnableMobilePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint
-                    .IsEnableUsbRead = source.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead
-                    .IsEnableWebBrowser = source.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser
+                    .IsEnableAuthDevice = source.PublicUserSetting.FunctionLimit.IsEnableAuthDevice
+                    .IsEnableMobilePrint = source.PublicUserSetting.FunctionLimit.IsEnableMobilePrint
+                    .IsEnableUsbRead = source.PublicUserSetting.FunctionLimit.IsEnableUsbRead
+                    .IsEnableWebBrowser = source.PublicUserSetting.FunctionLimit.IsEnableWebBrowser
                     '\-I/F Version 5.4: set EnablePrint2 value is same as EnablePrint 
                     If source.PublicUserSetting.FunctionLimit.IsEnablePrint = True Then
                         If source.PublicUserSetting.ColorPrint.IsPrint = True Then

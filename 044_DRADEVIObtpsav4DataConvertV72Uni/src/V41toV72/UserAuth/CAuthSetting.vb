@@ -122,10 +122,10 @@ Namespace V41toV72.UserAuth
                         .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
                         .IsEnableAddressManualInput = source.PublicUserSetting.FunctionLimit.IsEnableAddressManualInput
                         .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
-                        .IsEnableAuthDevice = source.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice
-                        .IsEnableMobilePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint
-                        .IsEnableUsbRead = source.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead
-                        .IsEnableWebBrowser = source.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser
+                        .IsEnableAuthDevice = source.PublicUserSetting.FunctionLimit.IsEnableAuthDevice
+                        .IsEnableMobilePrint = source.PublicUserSetting.FunctionLimit.IsEnableMobilePrint
+                        .IsEnableUsbRead = source.PublicUserSetting.FunctionLimit.IsEnableUsbRead
+                        .IsEnableWebBrowser = source.PublicUserSetting.FunctionLimit.IsEnableWebBrowser
                         '↓V4.4 ADD
                         If source.PublicUserSetting.FunctionLimit.IsEnablePrint Then
                             If source.PublicUserSetting.ColorPrint.IsPrint Then

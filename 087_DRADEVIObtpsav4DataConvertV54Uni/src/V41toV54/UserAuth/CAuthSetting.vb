@@ -129,10 +129,10 @@ Public Class CAuthSetting
                .IsEnableAddressManualInput = source.PublicUserSetting.FunctionLimit.IsEnableAddressManualInput
                .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
 
-               .IsEnableAuthDevice = source.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice
-               .IsEnableMobilePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint
-               .IsEnableUsbRead = source.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead
-               .IsEnableWebBrowser = source.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser
+               .IsEnableAuthDevice = source.PublicUserSetting.FunctionLimit.IsEnableAuthDevice
+               .IsEnableMobilePrint = source.PublicUserSetting.FunctionLimit.IsEnableMobilePrint
+               .IsEnableUsbRead = source.PublicUserSetting.FunctionLimit.IsEnableUsbRead
+               .IsEnableWebBrowser = source.PublicUserSetting.FunctionLimit.IsEnableWebBrowser
 
                ' For the public user, the level follows the colour and black-and-white flags. If
                ' the function is allowed and colour print is on, it gives All. If colour is off

@@ -164,17 +164,14 @@ Namespace V41toV613.UserAuth
 
                         .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
 
-                        ' These four come from the external-server function limits, not from
-                        ' PublicUserSetting, so the public user gets the same values as the server
-                        ' setting.
-                        .IsEnableAuthDevice = source.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice
+                        .IsEnableAuthDevice = source.PublicUserSetting.FunctionLimit.IsEnableAuthDevice
 
                         ' 4-9-14.機能制限情報
-                        .IsEnableMobilePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint
-                        .IsEnableUsbRead = source.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead
+                        .IsEnableMobilePrint = source.PublicUserSetting.FunctionLimit.IsEnableMobilePrint
+                        .IsEnableUsbRead = source.PublicUserSetting.FunctionLimit.IsEnableUsbRead
 
                         ' 4-9-15.機能制限情報
-                        .IsEnableWebBrowser = source.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser
+                        .IsEnableWebBrowser = source.PublicUserSetting.FunctionLimit.IsEnableWebBrowser
 
                         '---2013/05/15 ADD START-------------------------------------------
                         ' MFP(UnityLib4.1以降)

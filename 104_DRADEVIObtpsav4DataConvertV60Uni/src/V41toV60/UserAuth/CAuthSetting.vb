@@ -121,10 +121,10 @@ Public Class CAuthSetting
                     .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
                     .IsEnableAddressManualInput = source.PublicUserSetting.FunctionLimit.IsEnableAddressManualInput
                     .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
-                    .IsEnableAuthDevice = source.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice
-                    .IsEnableMobilePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint
-                    .IsEnableUsbRead = source.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead
-                    .IsEnableWebBrowser = source.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser
+                    .IsEnableAuthDevice = source.PublicUserSetting.FunctionLimit.IsEnableAuthDevice
+                    .IsEnableMobilePrint = source.PublicUserSetting.FunctionLimit.IsEnableMobilePrint
+                    .IsEnableUsbRead = source.PublicUserSetting.FunctionLimit.IsEnableUsbRead
+                    .IsEnableWebBrowser = source.PublicUserSetting.FunctionLimit.IsEnableWebBrowser
                     ' Print, print-send and copy take their colour level from ColorPrint first,
                     ' then BwPrint. Example: IsEnablePrint True, ColorPrint.IsPrint False and
                     ' BwPrint.IsPrint True give "BlackOnly". IsEnablePrint False gives "Off"

@@ -115,12 +115,10 @@ Public Class CAuthSetting
                     .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
                     .IsEnableAddressManualInput = source.PublicUserSetting.FunctionLimit.IsEnableAddressManualInput
                     .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
-                    ' These four flags are taken from AuthMode.ServerSetting.FunctionLimit, not
-                    ' from PublicUserSetting.
-                    .IsEnableAuthDevice = source.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice
-                    .IsEnableMobilePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint
-                    .IsEnableUsbRead = source.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead
-                    .IsEnableWebBrowser = source.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser
+                    .IsEnableAuthDevice = source.PublicUserSetting.FunctionLimit.IsEnableAuthDevice
+                    .IsEnableMobilePrint = source.PublicUserSetting.FunctionLimit.IsEnableMobilePrint
+                    .IsEnableUsbRead = source.PublicUserSetting.FunctionLimit.IsEnableUsbRead
+                    .IsEnableWebBrowser = source.PublicUserSetting.FunctionLimit.IsEnableWebBrowser
                     ' For an enabled print, print-send or copy, colour permission takes precedence
                     ' over black-and-white. For example, IsEnablePrint=True,
                     ' ColorPrint.IsPrint=False and BwPrint.IsPrint=True gives "BlackOnly". A

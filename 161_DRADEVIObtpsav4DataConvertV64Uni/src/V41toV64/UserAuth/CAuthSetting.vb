@@ -136,12 +136,10 @@ Public Class CAuthSetting
 					.IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
 					.IsEnableAddressManualInput = source.PublicUserSetting.FunctionLimit.IsEnableAddressManualInput
 					.IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
-					' These four are read from the server-setting limits, not from
-					' PublicUserSetting, so the public user gets the server-setting values.
-					.IsEnableAuthDevice = source.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice
-					.IsEnableMobilePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint
-					.IsEnableUsbRead = source.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead
-					.IsEnableWebBrowser = source.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser
+					.IsEnableAuthDevice = source.PublicUserSetting.FunctionLimit.IsEnableAuthDevice
+					.IsEnableMobilePrint = source.PublicUserSetting.FunctionLimit.IsEnableMobilePrint
+					.IsEnableUsbRead = source.PublicUserSetting.FunctionLimit.IsEnableUsbRead
+					.IsEnableWebBrowser = source.PublicUserSetting.FunctionLimit.IsEnableWebBrowser
 
 
 					'Ver 2.0
