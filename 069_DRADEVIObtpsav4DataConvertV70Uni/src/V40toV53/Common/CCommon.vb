@@ -28,11 +28,16 @@ Public Class CCommon
     End Function
 
     ''' <summary>
-    ''' Both Nothing and "" return False. Other text goes through CBool: "True"/"False" in any case,
-    ''' or a number, where nonzero is True. Anything else throws InvalidCastException.
+    ''' Both Nothing and "" return False, and "On"/"Off" in any case give True/False. Other text goes
+    ''' through CBool: "True"/"False" in any case, or a number, where nonzero is True. Anything else
+    ''' throws InvalidCastException.
     ''' </summary>
     Public Shared Function ChengeBoolean(ByVal strParam As String) As Boolean
         If strParam = "" Then
+            Return False
+        ElseIf strParam.ToUpperInvariant() = "ON" Then
+            Return True
+        ElseIf strParam.ToUpperInvariant() = "OFF" Then
             Return False
         Else
             Return CBool(strParam)
