@@ -44,7 +44,7 @@ Public Class CTrack
         Dim intCount As Integer = 0
 
         With destList ' NEW_Device_UserAuth.CTrackInfoCollection
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
                 ' search new data 
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
@@ -62,7 +62,8 @@ Public Class CTrack
                 If n > 0 Then ' If any changes are found then process
                     ' Pairing is by position. The k-th source item flagged nothing, Modify or Add
                     ' is written into the k-th destination item flagged Modify or Add at or after
-                    ' intStartIndex, so both lists must keep the same order.
+                    ' intStartIndex, so both lists must keep the same order. Source items beyond
+                    ' the flagged destination items are not written.
                     For Each olditem As OLD_Device_UserAuth.CTrackInfo In sourceList
                         Select Case olditem.EditFlag
                             Case OLD_Device_Common.CEnumDefine.EEditFlag.Registered _
@@ -70,6 +71,7 @@ Public Class CTrack
                                 , OLD_Device_Common.CEnumDefine.EEditFlag.Appended
                                 ' This overwrites the existing destination item in place rather
                                 ' than adding a new one.
+                                If intCount >= n Then Exit For
                                 ConvertItem(olditem, .Item(intIndexList(intCount)))
                                 intCount = intCount + 1
                             Case Else

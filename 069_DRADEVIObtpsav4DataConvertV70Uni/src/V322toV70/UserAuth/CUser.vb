@@ -43,7 +43,7 @@ Namespace V322toV70.UserAuth
             Dim intEditDestCount As Integer = 0
             Dim intEditSourceCount As Integer = 0
             ' ===== 追加なのか変更なのかをフラグから判断する =====
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' This collects, in order, the indexes from intStartIndex onward whose EditFlag is
                 ' 2 or 4. These are the only slots that get overwritten.
                 For intIndex As Integer = intStartIndex To destList.Count - 1
@@ -67,6 +67,7 @@ Namespace V322toV70.UserAuth
                         Select Case userInfo.EditFlag
 
                             Case 0, 1, 3
+                                If intEditSourceCount >= intEditDestCount Then Exit For
                                 ConvertItem(userInfo, destList.Item(intEditDestArray(intEditSourceCount)), oAppOption)
 
                                 intEditSourceCount += 1

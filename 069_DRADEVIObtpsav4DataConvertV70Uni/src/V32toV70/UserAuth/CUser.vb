@@ -31,11 +31,11 @@ Namespace V32toV70.UserAuth
 			Dim intUpdateCount As Integer = 0
 			Dim intConvertCount As Integer = 0
 
-			' Nothing is scanned unless intStartIndex is below the last index. When it is the last
-			' index or beyond, the function returns 0.
+			' Nothing is scanned unless intStartIndex is at most the last index. When it is beyond
+			' the last index, the function returns 0.
 			With destList
 				' -- 差分変換対象を探す
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 
 					For index As Integer = intStartIndex To .Count - 1
 
@@ -57,13 +57,14 @@ Namespace V32toV70.UserAuth
 					If intUpdateCount > 0 Then
 
 						' The nth source entry flagged NEW, DELETE or READ_ERROR is written into
-						' the nth collected destination index. There must be no more such source
-						' entries than collected indexes.
+						' the nth collected destination index. Such source entries beyond the
+						' collected indexes are not written.
 						For Each sourceItem As v3.DataObjectV32.Device.UserAuth.CUserInfo In sourceList
 
 							Select Case sourceItem.EditFlag
 								Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
 
+									If intConvertCount >= intUpdateCount Then Exit For
 									ConvertItem(sourceItem, .Item(intUpdateIndexList(intConvertCount)), oAppOption)
 
 									intConvertCount += 1

@@ -40,9 +40,9 @@ Namespace V34toV70.Address
             Dim list() As Integer
             Dim Editcount As Integer = 0
             Dim insertCount As Integer = 0
-            ' Nothing is done and 0 is returned unless intStartIndex lies before the last dest
-            ' index; with four items only 0, 1 and 2 pass.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is done and 0 is returned unless intStartIndex lies at or before the last
+            ' dest index; with four items only 0, 1, 2 and 3 pass.
+            If intStartIndex <= destList.Count - 1 Then
                 With destList
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
@@ -60,6 +60,7 @@ Namespace V34toV70.Address
                             Select Case source.EditFlag
                                 Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                                     If IsEnableSendMode(source) Then     'Faxが含まれるのを除く
+                                        If insertCount >= Editcount Then Exit For
                                         ConvertItem(source, .Item(list(insertCount)))
                                         insertCount = insertCount + 1
                                     End If

@@ -51,9 +51,9 @@ Namespace V34toV70.UserAuth
 
 			'Find data exists in source and dest data.
 			With destList
-				' The scan runs only when intStartIndex is below Count - 1; with Count 5 it runs
-				' for a start of 0 to 3 and is skipped for a start of 4.
-				If intStartIndex < (.Count - 1) Then
+				' The scan runs only when intStartIndex is below Count; with Count 5 it runs
+				' for a start of 0 to 4 and is skipped for a start of 5.
+				If intStartIndex <= (.Count - 1) Then
 					' Collect, in ascending order, the positions of destination entries flagged
 					' Update or Delete; these are the slots that source items are written into.
 					For intDestCount As Integer = intStartIndex To (.Count - 1)
@@ -71,13 +71,15 @@ Namespace V34toV70.UserAuth
 					If intEditCountToDestNum > 0 Then
 						' Source items flagged NoSet, Add or Update are paired with the collected
 						' slots in order: the first such item goes to the first slot, the second
-						' to the second, and so on. Source items with any other flag take no slot.
+						' to the second, and so on. Source items with any other flag take no slot,
+						' and items beyond the slots are not written.
 						For Each objSource As V34_DataObject.Device.UserAuth.CUserInfo In sourceList
 							Select Case objSource.EditFlag
 								Case V34_DataObject.Device.Common.CEnumDefine.eEditFlag.Registered, V34_DataObject.Device.Common.CEnumDefine.eEditFlag.Appended, V34_DataObject.Device.Common.CEnumDefine.eEditFlag.Modified
 									' The existing destination entry is passed as dest, so
 									' ConvertItem fills that entry and its return value is not
 									' needed.
+									If intCountSameSourceAndDest >= intEditCountToDestNum Then Exit For
 									ConvertItem(objSource, .Item(intEditCountToDest(intCountSameSourceAndDest)), oAppOption)
 									intCountSameSourceAndDest += 1
 							End Select

@@ -59,7 +59,7 @@ Namespace V40toV70.UserAuth
             With destList
 
                 '追加・変更の判定
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -87,9 +87,8 @@ Namespace V40toV70.UserAuth
                                     DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                     DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified      '追加・変更の場合
 
-                                ' The source may hold no more matching items than there are
-                                ' collected indices. A surplus item reads past the end of
-                                ' iAddedIndex and throws IndexOutOfRangeException.
+                                ' Matching items beyond the collected indices are not written.
+                                If iSourceCounter >= iAddedCounter Then Exit For
                                 ConvertItem(item, .Item(iAddedIndex(iSourceCounter)), oAppOption)
                                 iSourceCounter = iSourceCounter + 1
 

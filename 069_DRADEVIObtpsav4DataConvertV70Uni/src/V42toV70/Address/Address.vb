@@ -39,9 +39,9 @@ Namespace V42toV70.Address
             Dim SourceNo As Integer = 0
 
             With destList
-                ' Nothing is written and 0 is returned unless intStartIndex is below the last
+                ' Nothing is written and 0 is returned unless intStartIndex is at most the last
                 ' index of destList. Entries before intStartIndex are never touched.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For OverNo = intStartIndex To .Count - 1
                         Select Case .Item(OverNo).EditFlag
                             Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -60,11 +60,12 @@ Namespace V42toV70.Address
                             Select Case sourceitem.EditFlag
                                 ' Source entries flagged Modify are skipped, as are entries whose
                                 ' send mode IsEnableSendMode rejects. A skipped entry does not use
-                                ' up a slot.
+                                ' up a slot. Entries beyond the slots are not moved.
                                 Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
                                     If IsEnableSendMode(sourceitem) Then
                                         ' The slot already holds an object, so ConvertItem fills
                                         ' that instance in place rather than creating a new one.
+                                        If SourceNo >= intOverNo Then Exit For
                                         ConvertItem(sourceitem, .Item(allOverNo(SourceNo)))
                                         SourceNo += 1
                                     End If

@@ -31,7 +31,7 @@ Namespace V50toV30.UserAuth
 
             Dim intCounter As Integer = 0
             '新リストの未入力数分の現リスト位置
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Records, in ascending order, the positions of destList items flagged Invalid or
                 ' Delete. These are the free slots that converted items are written into.
                 With destList
@@ -50,7 +50,8 @@ Namespace V50toV30.UserAuth
                 '旧情報の移行
                 If intCurrentCount > 0 Then
                     ' Each source item flagged Create, Fix or Update takes the next free slot in
-                    ' order. Other flags are skipped and use no slot. For example, with free slots
+                    ' order. Other flags are skipped and use no slot, and items beyond the free
+                    ' slots are not written. For example, with free slots
                     ' {4, 7}, the first two qualifying items overwrite destList items 4 and 7, and
                     ' 2 is returned.
                     For Each srcitem As v4.DataObjectV50.Device.UserAuth.CUserInfo In sourceList
@@ -59,6 +60,7 @@ Namespace V50toV30.UserAuth
                                  v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '作成、適用済、更新の場合コンバートする
+                                If intCounter >= intCurrentCount Then Exit For
                                 ConvertItem(srcitem, destList.Item(arrListLimitOn(intCounter)), oAppOption)
                                 intCounter += 1
                         End Select

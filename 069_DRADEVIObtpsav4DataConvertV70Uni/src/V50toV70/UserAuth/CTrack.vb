@@ -54,7 +54,7 @@ Namespace V50toV70.UserAuth
             '変換先ForEach用
             With destList
                 '対象が存在するか
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     'データが存在する場合、変換元からAddモードのインデックスを検索しに移送対象データを取得する
                     For i = intStartIndex To .Count - 1
                         ' Collects, in ascending order, the destination indices from intStartIndex
@@ -78,13 +78,14 @@ Namespace V50toV70.UserAuth
                             ' Source entries flagged NoChanged, Modify or Ignore are written into
                             ' the collected slots in source order. The first goes into addList(0),
                             ' the next into addList(1), and so on. Entries with any other flag are
-                            ' skipped and use no slot.
+                            ' skipped and use no slot, and entries beyond the slots are not written.
                             Select Case moveElement.EditFlag
                                 ' ConvertItem fills the existing destination item in place and
                                 ' also sets its EditFlag from the source. A slot found as Add or
                                 ' Duplicate therefore takes the source entry's translated flag.
                                 Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
                                     'データコピー(歯抜けを考慮してaddList(j)を指定)
+                                    If j >= addCnt Then Exit For
                                     ConvertItem(moveElement, .Item(addList(j)), IsMonochrome)
                                     '移送済みデータ数をインクリメント
                                     j += 1

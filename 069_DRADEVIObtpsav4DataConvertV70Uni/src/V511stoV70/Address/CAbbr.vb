@@ -42,7 +42,7 @@ Public Class CAbbr
         Dim j As Integer = 0
 
         'コピー対象インデックス取得
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex <= destList.Count - 1 Then
             ' Only entries from intStartIndex onward that are flagged NEW or EDIT can be
             ' overwritten. Other entries are left as they are.
             For len = intStartIndex To destList.Count - 1
@@ -64,7 +64,7 @@ Public Class CAbbr
 
                 ' Only source entries flagged NEW, EDIT or DELETE that also pass the send mode
                 ' check are written. Each one takes the next free position in copyIndex, in list
-                ' order.
+                ' order; entries beyond the free positions are not written.
                 For Each source As DataObjectV511s.Device.Address.CAbbr In sourceList
                     Select Case source.EditFlag
                         Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -74,6 +74,7 @@ Public Class CAbbr
                             If IsEnableSendMode(source) = True Then
                                 ' dest is not Nothing here, so ConvertItem fills the existing
                                 ' object instead of creating a new one.
+                                If j >= listCount Then Exit For
                                 CAbbr.ConvertItem(source, destList(copyIndex(j)))
                                 j += 1
                             End If

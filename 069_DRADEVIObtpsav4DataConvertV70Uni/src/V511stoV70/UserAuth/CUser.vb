@@ -42,9 +42,9 @@ Public Class CUser
         Dim j As Integer = 0
 
         With destList
-            ' Only runs when the start index is before the last item, so a start at the last item
-            ' or beyond converts nothing and returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Only runs when the start index is at most the last item, so a start beyond the last
+            ' item converts nothing and returns 0.
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -60,12 +60,14 @@ Public Class CUser
                     'destListへの変換
                     For Each objSource As DataObjectV511s.Device.UserAuth.CUserInfo In sourceList
                         ' Source items flagged Add are skipped; Edit, Original and Delete items
-                        ' are written, in order, into the collected Edit/Add slots of destList.
+                        ' are written, in order, into the collected Edit/Add slots of destList;
+                        ' items beyond those slots are not written.
                         Select Case objSource.EditFlag
                             Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                 DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The return value is ignored because ConvertItem fills the
                                 ' existing destination object in place.
+                                If j >= cnt Then Exit For
                                 ConvertItem(objSource, .Item(indexList(j)), oAppOption)
                                 j += 1
                         End Select

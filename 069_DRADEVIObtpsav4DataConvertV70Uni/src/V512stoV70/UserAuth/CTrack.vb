@@ -33,9 +33,9 @@ Namespace V512stoV70.UserAuth
             Dim intRet As Integer = 0
             Dim deleteIndex() As Integer = Nothing
             Dim deleteCount As Integer = 0
-            ' When intStartIndex is at or past the last index, nothing is written and 0 is
+            ' When intStartIndex is past the last index, nothing is written and 0 is
             ' returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Only slots flagged Delete or Edit can be reused, and their indexes are kept in
                 ' ascending order.
                 For editIndex = intStartIndex To destList.Count - 1
@@ -49,7 +49,8 @@ Namespace V512stoV70.UserAuth
                 Next
                 If deleteCount > 0 Then
                     ' Source records flagged None, Modified or All_Delivery each take the next
-                    ' free slot in turn, and other flags take none. Example: free slots 3 and 5
+                    ' free slot in turn, and other flags take none; records beyond the free slots
+                    ' are not moved. Example: free slots 3 and 5
                     ' with sources flagged None, Delete, Modified put source 1 in slot 3 and
                     ' source 3 in slot 5, and return 2.
                     For Each Item As DataObjectV512s.Device.UserAuth.CTrackInfo In sourceList
@@ -58,6 +59,7 @@ Namespace V512stoV70.UserAuth
                             , DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified _
                             , DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
                                 '通信件数分処理を行う
+                                If intRet >= deleteCount Then Exit For
                                 ConvertItem(Item, destList(deleteIndex(intRet)), IsMonochrome)
                                 intRet = intRet + 1
                             Case Else

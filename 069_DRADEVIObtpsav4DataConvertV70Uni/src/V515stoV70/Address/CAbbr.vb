@@ -44,9 +44,9 @@ Namespace V515stoV70.Address
             Dim index As Integer = 0
 
             With destList
-                ' Nothing is overwritten and 0 is returned unless intStartIndex is below .Count -
-                ' 1. For example, with 5 items a start index of 4 or more does nothing.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is overwritten and 0 is returned unless intStartIndex is below .Count.
+                ' For example, with 5 items a start index of 5 or more does nothing.
+                If intStartIndex <= .Count - 1 Then
                     '以降の作っても追加されたのなら
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
@@ -71,7 +71,8 @@ Namespace V515stoV70.Address
                         For Each source As V515s.Device.Address.CAbbr In sourceList
                             ' Only source entries flagged DefaultSetting, None or Hide are moved.
                             ' They fill the collected slots in source order: the first such entry
-                            ' goes to dest(0), the next to dest(1).
+                            ' goes to dest(0), the next to dest(1). Entries beyond the slots are
+                            ' not moved.
                             Select Case source.EditFlag
                                 Case V515s.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      V515s.Device.Common.CEnumDefine.EEditFlag.Registered, _
@@ -82,6 +83,7 @@ Namespace V515stoV70.Address
                                         ' ConvertItem does not set keep the slot's earlier values,
                                         ' and the slot's Add or Modify flag is replaced by the one
                                         ' mapped from the source.
+                                        If index >= j Then Exit For
                                         ConvertItem(source, .Item(dest(index)))
                                         index += 1
                                     End If

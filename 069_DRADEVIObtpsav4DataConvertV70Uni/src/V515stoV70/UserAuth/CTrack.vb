@@ -38,9 +38,9 @@ Namespace V515stoV70.UserAuth
             Dim intCount As Integer = 0
 
             With destList
-                ' Nothing is written unless intStartIndex is below Count - 1. Otherwise destList
+                ' Nothing is written unless intStartIndex is below Count. Otherwise destList
                 ' is left as it is and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intIndex = intStartIndex To .Count - 1
                         ' Records, in ascending order, the positions from intStartIndex onward
                         ' whose items are Added or AddedChecked. These are the slots that source
@@ -57,13 +57,14 @@ Namespace V515stoV70.UserAuth
                     If intCount > 0 Then
                         ' Each source flagged Deleted, DeletedChecked or None overwrites the next
                         ' recorded slot in turn. Sources with any other flag are skipped and use
-                        ' no slot.
+                        ' no slot, and sources beyond the recorded slots are not written.
                         For Each source As p515sAuth.CTrackInfo In sourceList
                             Select Case source.EditFlag
                                 Case p515s.CEnumDefine.EEditFlag.Deleted, _
                                         p515s.CEnumDefine.EEditFlag.Deleted, _
                                         p515s.CEnumDefine.EEditFlag.Registered
 
+                                    If intEditCount >= intCount Then Exit For
                                     ConvertItem(source, .Item(intArr(intEditCount)), IsMonochrome)
                                     intEditCount += 1
 

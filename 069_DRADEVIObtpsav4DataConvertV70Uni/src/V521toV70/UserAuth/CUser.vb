@@ -32,9 +32,9 @@ Namespace V521toV70.UserAuth
             Dim seqDst As DataObjectV70.Device.UserAuth.CUserInfoCollection = destList
             Dim intEndIndex As Integer
 
-            ' Nothing is converted and 0 is returned when the start index is the last position or
-            ' beyond it.
-            If intStartIndex < seqDst.Count - 1 Then
+            ' Nothing is converted and 0 is returned when the start index is beyond the last
+            ' position.
+            If intStartIndex <= seqDst.Count - 1 Then
                 ' Collects, in ascending order, the destination indexes from the start index
                 ' onward whose entry is flagged Delete or Edit. These are the slots that source
                 ' users overwrite.
@@ -52,7 +52,8 @@ Namespace V521toV70.UserAuth
                     ' Source users flagged Write, Edit or None fill the collected slots in order.
                     ' For example, with start 2 and destination flags Edit, None, Delete, Write at
                     ' indexes 2 to 5, the slots are 2 and 4. Two qualifying source users then land
-                    ' at 2 and 4, and the function returns 2.
+                    ' at 2 and 4, and the function returns 2. Users beyond the slots are not
+                    ' written.
                     For Each uInfp As DataObjectV521.Device.UserAuth.CUserInfo In sourceList
                         Select Case uInfp.EditFlag
                             Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, _
@@ -60,6 +61,7 @@ Namespace V521toV70.UserAuth
                                  DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' ConvertItem fills the existing destination object in place, so
                                 ' its return value is not needed here.
+                                If intCount >= j Then Exit For
                                 ConvertItem(uInfp, seqDst(companyList(intCount)), oAppOption, IsMonochrome)
                                 intCount += 1
                         End Select

@@ -40,7 +40,7 @@ Namespace V53toV30.UserAuth
             Dim i As Integer = 0
 
             '必要なコピー位置を取得
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For iIndex As Integer = intStartIndex To destList.Count - 1
                     ' Only dest entries flagged ADD or UPDATE from intStartIndex onward are
                     ' recorded as write targets, in list order.
@@ -60,13 +60,14 @@ Namespace V53toV30.UserAuth
                         ' Source entries flagged ADD, UPDATE or BELOW_ADD_UPDATE are paired in
                         ' order with the recorded dest positions: the first match goes to the
                         ' first slot, and so on. Other source entries are skipped without using up
-                        ' a slot.
+                        ' a slot, and entries beyond the slots are not written.
                         If sourceItem.EditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended _
                             OrElse sourceItem.EditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified _
                             OrElse sourceItem.EditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended Then
 
                             ' ConvertItem overwrites the existing dest entry, including its
                             ' EditFlag.
+                            If i >= iMoveCount Then Exit For
                             ConvertItem(sourceItem, destList(iMoveIndex(i)))
                             i += 1
                         End If

@@ -57,9 +57,9 @@ Namespace V53toV31.Address
             Dim intAllInvalid() As Integer = Nothing
             Dim intInvalidMin As Integer = 0
             Dim intAll As Integer = 0
-            ' Nothing is scanned unless intStartIndex is below the last index. A start index on or
+            ' Nothing is scanned unless intStartIndex is at most the last index. A start index
             ' past the last slot returns 0 without touching destList.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     '-- 対象無効データが発生した場合
                     Select Case destList(i).EditFlag
@@ -82,7 +82,7 @@ Namespace V53toV31.Address
                     ' Source entries fill the collected slots in order, one slot each. Entries
                     ' flagged as invalid, or whose destination is not enabled, take no slot. With
                     ' slots 3 and 5 and two usable sources, the first overwrites index 3, the
-                    ' second index 5, and 2 is returned.
+                    ' second index 5, and 2 is returned. Sources beyond the slots are not moved.
                     For Each source As DataObjectV53.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
                             Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered,
@@ -91,6 +91,7 @@ Namespace V53toV31.Address
                                 If Not IsEnableSendMode(source) = True Then Continue For
                                 ' ConvertItem writes into the existing slot object, so fields it
                                 ' does not assign keep the slot's previous values.
+                                If intAll >= intInvalidMin Then Exit For
                                 ConvertItem(source, destList(intAllInvalid(intAll)))
                                 intAll += 1
                         End Select

@@ -33,9 +33,9 @@ Namespace V70toV30.UserAuth
             intSourceIndex = 0
 
             With destList
-                ' Nothing is moved unless intStartIndex is below Count - 1, so a start at the last
-                ' entry or beyond returns 0.
-                If intStartIndex >= (.Count - 1) Then
+                ' Nothing is moved unless intStartIndex is below Count, so a start beyond the last
+                ' entry returns 0.
+                If intStartIndex > (.Count - 1) Then
                     Return 0
                 End If
 
@@ -55,10 +55,11 @@ Namespace V70toV30.UserAuth
 
                     ' Pairs the nth flagged source entry (ADD, MODIFY or DELETE) with the nth
                     ' collected slot and converts it in place. Unflagged source entries are
-                    ' skipped and use no slot.
+                    ' skipped and use no slot; entries beyond the slots are not written.
                     For Each info As SrcUserAuth.CTrackInfo In sourceList
                         Select Case info.EditFlag
                             Case SrcCommon.EEditFlag.Appended, SrcCommon.EEditFlag.Modified, SrcCommon.EEditFlag.Deleted
+                                If intSourceIndex >= intAddCount Then Exit For
                                 ConvertItem(info, .Item(ArrayDiff(intSourceIndex)))
                                 intSourceIndex = intSourceIndex + 1
                             Case Else
