@@ -1,6 +1,7 @@
 Imports V20 = DRADEVIO.bt.psa.v2.DataObject.Device
 Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device
 Imports V30 = DRADEVIO.bt.psa.v3.DataObjectV30.Device
+Imports V421 = DRADEVIO.bt.psa.v4.DataObjectV421.Device
 Imports V70 = DRADEVIO.bt.psa.v4.DataObjectV70.Device
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
 Imports DRADEVIO.bt.psa.v4.DataConvertV70.UnityToUnity
@@ -26,6 +27,49 @@ Public Class V70ConvertTests
         Assert.Equal("sales@example.com", v20Data.Address.AbbrCollection(0).SendConfiguration.AddressInfo.EmailMode.ToInfo)
         Assert.Equal("bob", v20Data.Authentication.UserCollection(1).AuthUserSetting.UserName)
         Assert.Equal("Accounting", v20Data.Authentication.TrackCollection(0).TrackSetting.TrackName)
+    End Sub
+
+    <Fact>
+    Public Sub ThePublicUserKeepsItsOwnLimitsFromV41()
+        Dim v41Data As DRADEVIO.bt.psa.v4.DataObjectV41.Device.CDeviceData = DRADEVIO.bt.psa.v4.DataConvertV41.UnityToUnity.V20toV41.CConvertDevice.DataDataToV41(V23ConvertTests.NewV20Data())
+        ' The server-level limits stay off; the public user's own are on.
+        With v41Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit
+            .IsEnableAuthDevice = True
+            .IsEnableMobilePrint = True
+            .IsEnableUsbRead = True
+            .IsEnableWebBrowser = True
+        End With
+
+        With V41toV70.CConvertDevice.DataDatatoV70(v41Data, New CAppOption).Authentication.AuthSetting
+            Assert.False(.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser)
+            Assert.True(.PublicUserSetting.FunctionLimit.IsEnableAuthDevice)
+            Assert.True(.PublicUserSetting.FunctionLimit.IsEnableMobilePrint)
+            Assert.True(.PublicUserSetting.FunctionLimit.IsEnableUsbRead)
+            Assert.True(.PublicUserSetting.FunctionLimit.IsEnableWebBrowser)
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub MoveCollectionFillsAStartOnTheLastSlotAndStopsWhenTheSlotsRunOut()
+        ' One destination slot, the start on it: the first qualifying source entry fills it, the others are left.
+        Dim v30Abbrs = V31ConvertTests.NewV30Data().Address.AbbrCollection
+        For Each abbr As V30.Address.CAbbr In v30Abbrs
+            abbr.EditFlag = V30.Common.CEnumDefine.EEditFlag.Registered
+        Next
+        Dim abbrs As New V70.Address.CAbbrCollection
+        abbrs.Add(New V70.Address.CAbbr With {.EditFlag = V70.Common.CEnumDefine.EEditFlag.Registered})
+        Assert.Equal(1, V30toV70.Address.CAbbr.MoveCollection(v30Abbrs, abbrs, 0))
+        Assert.Equal("Sales", abbrs(0).Name)
+
+        ' V7.0 users, both unchanged, down onto one V4.2.1 Update slot.
+        Dim opt As New CAppOption
+        Dim v70Users = V20toV70.CConvertDevice.DataDatatoV70(V23ConvertTests.NewV20Data(), opt, False).Authentication.UserCollection
+        v70Users(0).EditFlag = V70.Common.CEnumDefine.EEditFlag.Registered
+        v70Users(1).EditFlag = v70Users(0).EditFlag
+        Dim users As New V421.UserAuth.CUserInfoCollection
+        users.Add(New V421.UserAuth.CUserInfo With {.EditFlag = V421.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V70toV421.UserAuth.CUser.MoveCollection(v70Users, users, 0, opt))
+        Assert.Equal("alice", users(0).AuthUserSetting.UserName)
     End Sub
 
 End Class
