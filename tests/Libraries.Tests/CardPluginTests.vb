@@ -26,4 +26,22 @@ Public Class CardPluginTests
             Directory.Delete(folder, True)
         End Try
     End Sub
+    <Fact>
+    Public Sub TheCardListKeepsTheStoredCardTypes()
+        ' As the user settings screens hand them over: the types first, then the card IDs.
+        Dim types As New Specialized.StringCollection
+        types.Add("TypeA")
+        Dim ids As New Specialized.StringCollection
+        ids.Add("0123")
+        Dim form As New GUI.FICCardSerialRead
+        form.CardType = GUI.FICCardSerialRead.CARD_FELICA
+        form.AuthNoList.Add("1")
+        form.UserNameList.Add("ann")
+        form.CardTypeList = types
+        form.CardIDList = ids
+        Using driver As New DialogDriver("", "")
+            Assert.Equal(Windows.Forms.DialogResult.OK, form.ShowDialog())
+        End Using
+        Assert.Equal("TypeA", form.CardTypeList(0))
+    End Sub
 End Class

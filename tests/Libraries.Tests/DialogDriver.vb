@@ -65,6 +65,8 @@ Friend Class DialogDriver
                 Find(dialog, "txtPassword").Text = m_CryptoKey
                 Find(dialog, "txtPasswordConfirm").Text = m_CryptoKey
                 Click(dialog, Find(dialog, "btnOK"))
+            Case "FICCardSerialRead"
+                Click(dialog, Find(dialog, "btnOK"))
             Case "FInputCryptoKey"
                 Find(dialog, "txtPassword").Text = m_CryptoKey
                 Click(dialog, Find(dialog, "btnOK"))
