@@ -101,4 +101,51 @@ Public Class SdkLibV422Tests
         Assert.Equal({"Sales", "Helpdesk", "Accounts"}, Names(Load(NewDeviceInfo("12345678")).Device.DeviceDataB02))
     End Sub
 
+    <Fact>
+    Public Sub TrackCountersAreReadFromEachTracksOwnList()
+        Dim tracks As New Device.UserAuth.CTrackInfoCollection
+        Dim index As New System.Collections.Hashtable
+        For Each id As String In {"1", "2"}
+            Dim track As New Device.UserAuth.CTrackInfo
+            track.TrackSetting.TrackID = id
+            index(id) = tracks.Add(track)
+        Next
+        ' Only the second track reports a total counter.
+        Dim reply As String = "<AppResGetTrackCounter><TrackCounterList>" &
+            "<TrackCounter><TrackID>1</TrackID><TrackType>Private</TrackType></TrackCounter>" &
+            "<TrackCounter><TrackID>2</TrackID><TrackType>Private</TrackType><TotalCounterList><Counter><Type>Total</Type><Count>80</Count></Counter></TotalCounterList></TrackCounter>" &
+            "</TrackCounterList></AppResGetTrackCounter>"
+
+        Assert.Equal(2, DRADEVIO.bt.psa.v4.Utility.CMessageUtility.SetTrackCounter(reply, "urn:test", tracks, index))
+        Assert.Equal(0, tracks(0).TrackCounter.TotalCounterList.Count)
+        Assert.Equal("80", tracks(1).TrackCounter.TotalCounterList(0).Count)
+    End Sub
+
+    <Fact>
+    Public Sub DnsServersKeepTheirOwnAddresses()
+        Dim network As New Device.AdminSetting.CDeviceNetworkSetting
+        ' The first server's address is empty.
+        Dim reply As String = "<AppResGetDeviceInfoDetail><TcpipGeneral><Dns><ServerList>" &
+            "<Server><Index>1</Index><IpAddress></IpAddress></Server>" &
+            "<Server><Index>2</Index><IpAddress>192.0.2.2</IpAddress></Server>" &
+            "</ServerList></Dns></TcpipGeneral></AppResGetDeviceInfoDetail>"
+
+        Assert.True(DRADEVIO.bt.psa.v4.Utility.CMessageUtility.SetDeviceNetworkSetting_TcpipGeneral(reply, "urn:test", network))
+        Dim servers As Device.AdminSetting.Network.Parameter.CDNSServerList = network.TcpipGeneral.Dns.DNSServerList
+        Assert.Equal("", servers(0).IpAddress)
+        Assert.Equal("192.0.2.2", servers(1).IpAddress)
+        Assert.Equal(8, servers.Count)
+    End Sub
+
+    <Fact>
+    Public Sub AuthDeviceMessageIsBuiltForAnIcCardWithoutCardSettings()
+        Dim setting As New Device.AdminSetting.Permanent.CAuthDeviceSetting
+        setting.DeviceAuthMethod = Device.AdminSetting.Permanent.CAuthDeviceSetting.DeviceAuthMethod_CardAuth
+        setting.CardAuthSetting.CardType = Device.AdminSetting.Permanent.CAuthDeviceSetting.CardType_Felica
+
+        Dim message As String = DRADEVIO.bt.psa.v4.Utility.CMessageUtility.GetAuthDeviceSettingMessage(setting, "urn:test")
+
+        Assert.Contains("CardAuth", message)
+    End Sub
+
 End Class
