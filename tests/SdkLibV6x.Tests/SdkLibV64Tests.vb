@@ -1,7 +1,10 @@
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 Imports DRADEVIO.bt.psa.v4.DataObjectV64
+Imports EditFlag = DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag
 Imports DRADEVIO.bt.psa.v4.SdkLibV64.PublicInterface
 
-''' <summary>SdkLibV64 (073): its load through CLoadController against the stand-in device.</summary>
+''' <summary>SdkLibV64 (073): its load and its write through CLoadController and CWriteController against the stand-in device, and the write's user and track lists.</summary>
 Public Class SdkLibV64Tests
     Implements IDisposable
 
@@ -32,6 +35,67 @@ Public Class SdkLibV64Tests
         Dim data As Device.CDeviceData = controller.Device.DeviceDataB02
         Assert.Equal({"Sales", "Support", "Accounts"}, Names(data))
         Assert.Equal({"alice", "bob"}, data.Authentication.UserCollection.Cast(Of Device.UserAuth.CUserInfo)().Select(Function(u) u.AuthUserSetting.UserName).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub WriteLeavesTheChangedEntryOnTheDevice()
+        Dim device As CDevice = Load().Device
+        ' As a device plug-in prepares a loaded device for editing: the edit and the state before it start from the device's data.
+        device.DeviceData = device.DeviceDataB02.Copy()
+        device.DeviceDataB01 = device.DeviceDataB02.Copy()
+        Dim entry As Device.Address.CAbbr = device.DeviceData.Address.AbbrCollection.Cast(Of Device.Address.CAbbr)().First(Function(a) a.Name = "Support")
+        entry.Name = "Helpdesk"
+        entry.EditFlag = EditFlag.Modified
+
+        ' V6.4's write also looks up the user function's selection, which a device plug-in's list holds.
+        Dim info As CDeviceManagementInfo = m_Device.DeviceInfo("12345678")
+        info.LoadConfigList.Add(New CLoadConfig(CEnumDefine.EFunction.User) With {.DoLoad = False})
+        Dim writer As CWriteController = Nothing
+        StandInDevice.OnUiThread(Sub()
+                                     writer = New CWriteController(m_Device.Folder, m_Device.Folder, "key", device, info, False, False, Nothing)
+                                     writer.Execute()
+                                 End Sub)
+
+        Assert.True(writer.LoadResult, writer.LastError.ToString())
+        Assert.Equal({"Sales", "Helpdesk", "Accounts"}, Names(Load().Device.DeviceDataB02))
+    End Sub
+
+    ''' <summary>A user as the edit screens leave it: an edited entry with its number on the device.</summary>
+    Private Shared Function EditedUser(ByVal authNo As String, ByVal card As String) As Device.UserAuth.CUserInfo
+        Dim user As New Device.UserAuth.CUserInfo
+        user.AuthUserSetting.AuthNo = authNo
+        user.AuthUserSetting.CardAuthData = card
+        user.EditFlag = EditFlag.Modified
+        Return user
+    End Function
+
+    <Fact>
+    Public Sub UserListForTheWriteComparesWithoutWipingTheDevicesUsers()
+        Dim device As New CDevice
+        device.DeviceDataB02.Authentication.UserCollection.Add(EditedUser("7", "stored-card"))
+        device.DeviceData.Authentication.UserCollection.Add(EditedUser("7", "new-card"))
+        device.DeviceData.Authentication.UserCollection.Add(EditedUser("9", "other-card"))
+
+        Dim list = DRADEVIO.bt.psa.v4.SdkLibV64.Converter.CAuthDataUtility.CreateRegistUserListOmitIcCard(device)
+
+        Assert.Equal({"9"}, list.Cast(Of Device.UserAuth.CUserInfo)().Select(Function(u) u.AuthUserSetting.AuthNo).ToArray())
+        Assert.Equal("stored-card", device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(7).AuthUserSetting.CardAuthData)
+    End Sub
+
+    <Fact>
+    Public Sub TrackListForThePackageGivesANewTrackAnUnusedId()
+        Dim device As New CDevice
+        device.DeviceData.Authentication.AuthCapability.MaxEntry = "3"
+        For Each id As String In {"1", "0"}
+            Dim track As New Device.UserAuth.CTrackInfo
+            track.TrackSetting.TrackID = id
+            track.EditFlag = EditFlag.Appended
+            device.DeviceData.Authentication.TrackCollection.Add(track)
+        Next
+
+        Dim list = DRADEVIO.bt.psa.v4.SdkLibV64.Converter.CAuthDataUtility.CreateRegistTrackListForPackage(device)
+
+        Assert.Equal({"1", "2"}, list.Cast(Of Device.UserAuth.CTrackInfo)().Select(Function(t) t.TrackSetting.TrackID).ToArray())
     End Sub
 
 End Class
