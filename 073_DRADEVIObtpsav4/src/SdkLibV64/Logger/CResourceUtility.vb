@@ -315,9 +315,9 @@ Namespace SdkLibV64.Logger
         Public Shared Function GetResourceMessage(ByVal baseNameSpace As String, ByVal _MessageId As String) As String
             Dim ResourceId As String
 
-            ' Nothing or "" falls back to the default namespace plus "Message.".
+            ' Nothing or "" falls back to the default message namespace.
             If baseNameSpace Is Nothing OrElse baseNameSpace.Equals("") Then
-                ResourceId = DEFAULT_NAMESPACE & "Message." & _MessageId
+                ResourceId = DEFAULT_NAMESPACE & _MessageId
             Else
                 ResourceId = baseNameSpace & ".Message." & _MessageId
             End If
@@ -370,8 +370,7 @@ Namespace SdkLibV64.Logger
             Else
                 rId = sRootNamespace & "." & target.Name
             End If
-            rId = sRootNamespace & "." & target.Name
-            ' The key used is root name, dot, control Name.
+            ' The key used is the five-digit Tag id, or else root name, dot, control Name.
             Dim res As String = GetResource(rId)
             Return res
         End Function
