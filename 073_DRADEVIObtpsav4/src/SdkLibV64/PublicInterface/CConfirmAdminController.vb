@@ -33,14 +33,15 @@ Namespace SdkLibV64.PublicInterface
         End Sub
 
         Public Sub Execute()
-            Dim pro As New FCommonProgress()
-            pro.ComExecutable = m_ComExecutable
+            Using pro As New FCommonProgress()
+                pro.ComExecutable = m_ComExecutable
 
-            ' Lets pending window messages be handled before the modal loop starts.
-            System.Windows.Forms.Application.DoEvents()
+                ' Lets pending window messages be handled before the modal loop starts.
+                System.Windows.Forms.Application.DoEvents()
 
-            ' No owner is passed, so the dialog is not tied to a parent form.
-            pro.ShowDialog()
+                ' No owner is passed, so the dialog is not tied to a parent form.
+                pro.ShowDialog()
+            End Using
         End Sub
 
 #Region "戻り値関連"
