@@ -39,12 +39,13 @@ Namespace SdkLibV64.PublicInterface
         End Sub
 
         Public Sub Execute()
-            Dim pro As New FCommonProgress()
-            pro.ComExecutable = m_ComExecutable
+            Using pro As New FCommonProgress()
+                pro.ComExecutable = m_ComExecutable
 
-            System.Windows.Forms.Application.DoEvents()
-            ' A Nothing parent shows the dialog without an explicit owner.
-            pro.ShowDialog(m_ParentForm)
+                System.Windows.Forms.Application.DoEvents()
+                ' A Nothing parent shows the dialog without an explicit owner.
+                pro.ShowDialog(m_ParentForm)
+            End Using
         End Sub
 
 #Region "戻り値関連"
