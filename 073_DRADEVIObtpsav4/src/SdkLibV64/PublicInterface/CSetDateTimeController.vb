@@ -41,11 +41,12 @@ Namespace SdkLibV64.PublicInterface
         End Sub
 
         Public Sub Execute()
-            Dim pro As New FCommonProgress()
-            pro.ComExecutable = m_ComExecutable
+            Using pro As New FCommonProgress()
+                pro.ComExecutable = m_ComExecutable
 
-            System.Windows.Forms.Application.DoEvents()
-            pro.ShowDialog(m_ParentForm)
+                System.Windows.Forms.Application.DoEvents()
+                pro.ShowDialog(m_ParentForm)
+            End Using
         End Sub
 
 #Region "戻り値関連"
