@@ -311,7 +311,7 @@ Namespace Utility
                 Else
                     ' Both "-1" and an empty value mean no alternative server is selected, so the
                     ' element is left out.
-                    If copy_AuthSetting.AuthMode.ServerSetting.AlternativeServerSetting.Detail.AlternativeServerSelect.Equals("-1") _
+                    If "-1".Equals(copy_AuthSetting.AuthMode.ServerSetting.AlternativeServerSetting.Detail.AlternativeServerSelect) _
                         Or String.IsNullOrEmpty(copy_AuthSetting.AuthMode.ServerSetting.AlternativeServerSetting.Detail.AlternativeServerSelect) Then
                         copy_AuthSetting.AuthMode.ServerSetting.AlternativeServerSetting.Detail.AlternativeServerSelect = Nothing
                     End If
