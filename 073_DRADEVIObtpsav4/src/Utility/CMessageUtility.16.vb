@@ -189,8 +189,7 @@ Namespace Utility
             Dim parentNode As Xml.XmlNode = Nothing
             Dim newNode As Xml.XmlElement = Nothing
             ' LoadXml runs before this Try, so a parse error reaches the caller. Any error raised
-            ' inside the Try is swallowed, and the serialized text from above is returned as it
-            ' stood.
+            ' inside the Try is passed on to the caller as well.
             Try
                 ' SetArraySize
                 list = doc.SelectNodes("//ContentInfo")
@@ -239,7 +238,7 @@ Namespace Utility
                 End If
 
             Catch ex As Exception
-
+                Throw
             Finally
                 doc = Nothing
                 list = Nothing
