@@ -20,8 +20,8 @@ Namespace Utility
                 ' Nothing is changed when the reply has no ExternalCertificateInfo element.
                 Dim nNode As XmlNode = xmlDoc.SelectSingleNode("//ExternalCertificateInfo")
                 If Not (nNode Is Nothing) Then
-                    ExternalCertificateInfo.CertType = sType
                     ExternalCertificateInfo.CertId = xmlDoc.SelectSingleNode("//ExternalCertificateInfo/CertId/text()").Value
+                    ExternalCertificateInfo.CertType = sType
                     If xmlDoc.SelectSingleNode("//ExternalCertificateInfo/Issuer/text()") IsNot Nothing Then
                         ExternalCertificateInfo.Issuer = xmlDoc.SelectSingleNode("//ExternalCertificateInfo/Issuer/text()").Value
                     Else
@@ -95,8 +95,10 @@ Namespace Utility
                         ExternalCertificateInfo.ValidEnd.Second = "0"
                     End If
                 End If
+                Return True
             Catch ex As Exception
                 Dim excep As Exception = ex
+                Return False
             End Try
         End Function
 
@@ -141,10 +143,14 @@ Namespace Utility
                 With oExternalCertificateDate
                     ConvertDate = New DateTime(CInt(.Year), CInt(.Month), CInt(.Day), CInt(.Hour), CInt(.Minute), CInt(.Second))
                     nTimeZoneMin = DateTimeSetting.ComDateTime.TimeZone2.Minute
-                    ' Only a device minute of "30" is turned into a fraction (".5"). Any other
-                    ' minute value is placed after the decimal point as it stands.
+                    ' Device minutes of "30", "45" and "15" are turned into fractions (".5", ".75",
+                    ' ".25"). Any other minute value is placed after the decimal point as it stands.
                     If nTimeZoneMin = "30" Then
                         nTimeZoneMin = "5"
+                    ElseIf nTimeZoneMin = "45" Then
+                        nTimeZoneMin = "75"
+                    ElseIf nTimeZoneMin = "15" Then
+                        nTimeZoneMin = "25"
                     End If
 
                     ' For an East zone the device offset is subtracted and for a West zone it is
