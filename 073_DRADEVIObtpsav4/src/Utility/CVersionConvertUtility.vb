@@ -18,8 +18,8 @@ Namespace Utility
             ' Keeps only the address fields that match the entry's SendMode and drops the rest. It
             ' works from a copy because step 1 blanks the very fields that step 2 reads back.
             ' SendMode itself is never cleared, so the Select below still sees the entry's own
-            ' mode. Any exception, for example from a Nothing sub-object, is swallowed, and target
-            ' stays as far as the mapping got.
+            ' mode. Any exception, for example from a Nothing sub-object, is passed on to the
+            ' caller.
             Try
                 '0.Copy
                 Dim oCopyAbbr As DRADEVIO.bt.psa.v4.DataObjectV64.Device.Address.CAbbr = target.Copy
@@ -100,7 +100,7 @@ Namespace Utility
                 End If
 
             Catch ex As Exception
-                ' nothing
+                Throw
             Finally
                 ' nothing
             End Try
