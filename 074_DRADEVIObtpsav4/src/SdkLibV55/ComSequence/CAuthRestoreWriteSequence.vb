@@ -119,6 +119,8 @@ Namespace SdkLibV55.ComSequence
             If m_targetDevice Is Nothing Then
                 'データがない場合は失敗とする
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Return
             End If
             ''@@@MDIM_DOC(J-FRE-MDIM-N506)
 
@@ -298,6 +300,8 @@ Namespace SdkLibV55.ComSequence
             RaiseEvent NextProgress(30)
             If Login() = False Then
                 LastError = ESDKLIBERROR.LOGIN
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
 
@@ -309,12 +313,15 @@ Namespace SdkLibV55.ComSequence
 
             If GetDeviceInfo_SupportFunction() = False Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
 
             ' Connect, login and the support-function read return before this Try. On those
-            ' failures the Finally block below does not run, so there is no unlock, logout or log
-            ' footer.
+            ' failures the Finally block below does not run, so there is no unlock; login and
+            ' support-function failures write the footer and close the log themselves.
             Try
                 If EnterDeviceLock() = False Then
                     LastError = ESDKLIBERROR.DEVICE_LOCK
