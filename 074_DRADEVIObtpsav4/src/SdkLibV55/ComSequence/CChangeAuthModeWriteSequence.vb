@@ -119,13 +119,18 @@ Namespace SdkLibV55.ComSequence
 
             If Not GetDeviceInfo_SupportFunction() Then
                 Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
 
-            ' Any exception inside this Try is swallowed by the empty Catch. After Finally runs,
-            ' the function returns the Boolean default False, and LastError keeps whatever value
-            ' it had. Returns before this Try (connect, login, support check) skip the Finally, so
-            ' they neither release the lock, log out nor close the logger.
+            ' Any exception inside this Try is swallowed by the Catch. After Finally runs,
+            ' the function returns the Boolean default False. LastError keeps whatever value it
+            ' had, unless the recovery backup is saved and no error was set, in which case the
+            ' Catch sets SET_AUTHSETTING. Returns before this Try (connect, login, support
+            ' check) skip the Finally; connect and login failures neither log out nor close the
+            ' logger, and none of them release the lock.
             Try
                 ' The lock is requested inside Try, so ExitDeviceLock in Finally runs for every
                 ' later exit, including a failed lock attempt.
@@ -464,7 +469,7 @@ Namespace SdkLibV55.ComSequence
                     End If
                 End If
                 RaiseEvent NextProgress(98)
-                ' MaxNumberOfBox must convert to Int32. A conversion exception ends in the empty
+                ' MaxNumberOfBox must convert to Int32. A conversion exception ends in the
                 ' Catch, and the function returns False.
                 If Not GetBoxData(Convert.ToInt32(m_targetDevice.DeviceDataB02.DeviceBox.BoxConfigurationInfo.BoxConfiguration.User.MaxNumberOfBox)) Then
                     Return False
@@ -487,6 +492,9 @@ Namespace SdkLibV55.ComSequence
                 Return True
 
             Catch ex As Exception
+                If Me.LastError = ESDKLIBERROR.NO_ERROR AndAlso System.IO.File.Exists(strBackupFileName) Then
+                    Me.LastError = ESDKLIBERROR.SET_AUTHSETTING
+                End If
             Finally
                 ' Cleanup is wrapped so nothing escapes the Finally. An exception in one step
                 ' skips the steps after it and is swallowed.
