@@ -47,6 +47,8 @@ Namespace SdkLibV55.ComSequence
             RaiseEvent NextProgress(10)
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Return
             End If
             ' The result device starts as a copy of the target, so writes to the target's data do
             ' not alter it until the success branch below.
@@ -108,6 +110,9 @@ Namespace SdkLibV55.ComSequence
             'Get SupportFunctionList
             If GetDeviceInfo_SupportFunction() = False Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
 
@@ -127,8 +132,10 @@ Namespace SdkLibV55.ComSequence
                 End If
                 If AuditLogStatus = EAuditLogStatus.Full Then
                     Dim dispMsg As New CMessageBox
-                    progressResume()
+                    progressSuspend()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    progressResume()
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 ElseIf AuditLogStatus = EAuditLogStatus.NearFull Then
                     Dim dispMsg As New CMessageBox
