@@ -18,7 +18,8 @@ Namespace SdkLibV55.ComSequence
         Public Shared Function ConvertDeviceManagementInfo(ByVal source As DODM.CDeviceManagementInfo) As DODM4.CBackupDeviceManagementInfo
             Dim ret As New DODM4.CBackupDeviceManagementInfo
             ret.AccessLimitOn = source.AccessLimitOn
-            ret.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy
+            Dim permList As DODM4.CAccessPermissionCollection = convertAccessPermessionList(source.AccessPermissionList)
+            ret.AccessPermissionList = If(permList Is Nothing, Nothing, permList.Copy)
             ret.AdminInfo.Password = source.AdminInfo.Password
             ret.FWVersion = source.FWVersion
             ret.GroupName = source.GroupName
