@@ -41,11 +41,13 @@ Namespace SdkLibV55.ComSequence
             ' 状況を知らせる
             RaiseEvent NextProgress(100)
 
-            ' Execute replaces the target device with a new, empty CDevice. A device set through
-            ' the Device property before the run is not kept afterwards.
-            m_targetDevice = New CDevice
+            ' Execute creates a new, empty CDevice only when none was set through the Device
+            ' property, so a device set before the run is kept afterwards.
+            If m_targetDevice Is Nothing Then
+                m_targetDevice = New CDevice
+            End If
 
-            ' TakEnd is raised last, after the new device is in place.
+            ' TakEnd is raised last, after the device is in place.
             RaiseEvent TakEnd()
 
         End Sub
@@ -66,8 +68,8 @@ Namespace SdkLibV55.ComSequence
         End Function
 
         ''' <summary>
-        ''' Uses the same inherited field that Execute overwrites, so reading it after Execute
-        ''' returns the new CDevice.
+        ''' Uses the same inherited field that Execute fills when it is empty, so reading it after
+        ''' Execute returns the device set before it, or the new CDevice.
         ''' </summary>
         Public Property Device() As CDevice Implements IComExecutable.Device
             Get
