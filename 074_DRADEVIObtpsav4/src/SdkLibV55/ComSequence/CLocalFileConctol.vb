@@ -436,6 +436,9 @@ Namespace SdkLibV55.ComSequence
         Public Shared Function ImportLocalFile(ByVal _FileName As String, ByVal cryptoKey As String) As CDevice
             '成果物を読み込む
             Dim _CommonBackupContainer As CCommonBackupContainer = CBackupDataFactory.LoadFromFileWithCrypto(_FileName, cryptoKey)
+            If (_CommonBackupContainer Is Nothing) Then
+                Return Nothing
+            End If
 
             'Sdk_CommonBackupContainerから必要な情報を抜き出す
             Dim pDevice As CDevice = _CommonBackupContainer.MfpDataList(0).IntegratedMfpData.Device
