@@ -416,9 +416,9 @@ Namespace SdkLibV55.ComSequence
 
                     iFailureCnt += 1
 
-                    sReqBaseUrl = sReqBaseUrl.Replace("<SendGroup />", "")
-
                     sReqBaseUrl = CMessageUtility.GetGroupAbbrMessage(info, m_MessageNamespace)
+
+                    sReqBaseUrl = sReqBaseUrl.Replace("<SendGroup />", "")
 
                     '登録
                     Dim sReqBody As String = String.Format("<AppReqSetGroupAbbr>" &
