@@ -262,8 +262,9 @@ Partial Public MustInherit Class CSdkSequence
         detailCode = 0
         Try
             myLogger.XmlLog("RestartDevice_In", MaskKeysForLog(reqXml, m_AuthKey, m_LockKey))
-            ' The timeout is set on the shared m_Req and is not restored here. Every later request
-            ' through m_Req also waits up to REBOOT_TIMEOUT milliseconds.
+            ' The timeout is set on the shared m_Req for the reboot request only and is restored
+            ' once that request returns or throws.
+            Dim prevTimeout As Integer = m_Req.Timeout
             m_Req.Timeout = REBOOT_TIMEOUT
             Try
                 resXml = m_Req.Request("AppReqReboot", statusCode, detailCode, reqXml)
@@ -273,6 +274,8 @@ Partial Public MustInherit Class CSdkSequence
                 ' On this path m_Response and m_Fault keep their earlier values, and no reply is
                 ' logged.
                 Return True
+            Finally
+                m_Req.Timeout = prevTimeout
             End Try
             myLogger.XmlLog("RestartDevice_Out", resXml)
             m_Response = resXml
