@@ -481,7 +481,7 @@ Partial Public MustInherit Class CSdkSequence
                 m_Fault = CMessageUtility.GetFault(strResponse, m_MessageNamespace)
                 GetOpenApiError()
                 log("GetAuditLogStatus", False)
-                LastError = ESDKLIBERROR.GET_COUNTER_SIZE
+                LastError = ESDKLIBERROR.GET_OPTION
                 Return False
             End If
         Catch ex As Exception
