@@ -419,7 +419,7 @@ Namespace SdkLibV55.ComSequence
             ' is known to be over 20 bytes here, so Substring never runs past its end.
             While System.Text.Encoding.GetEncoding("SHIFT-JIS").GetByteCount(strWork) < 20
                 strPrev = strWork
-                strWork = String.Format(strWork & "{0}", BoxNameToUserName.Substring(nIndex, 1))
+                strWork = strWork & BoxNameToUserName.Substring(nIndex, 1)
                 ' This keeps a double-byte character from being split at the limit. For example,
                 ' with 19 bytes built and a 2-byte character next, the total becomes 21, so the
                 ' 19-byte prefix is returned and the result is shorter than 20.
