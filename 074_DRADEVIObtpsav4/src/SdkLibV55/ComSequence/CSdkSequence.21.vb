@@ -183,6 +183,7 @@ Namespace SdkLibV55.ComSequence
             ' Both zips extract into the same WSDL folder that holds them, so whichever zip is
             ' chosen supplies the files used there.
             CZipUtility.ExtractZip(zipfile, m_DataFolder + "\Define\MnvZsPh50Plugin\WSDL")
+            Return True
         End Function
 
         ''' <summary>
