@@ -411,7 +411,7 @@ Namespace SdkLibV55.ComSequence
                 Me.myLogger.log(filePath, "DeleteUserAuthDataByPackage_AttachmentFile", "")
 
                 If CMessageUtility.IsAck(res, m_MessageNamespace) Then
-                    MyClass.log("DeltePackageData", True, GetMessageResource("UserAuthData"))
+                    MyClass.log("DeletePackageData", True, GetMessageResource("UserAuthData"))
                 Else
                     m_Fault = CMessageUtility.GetFault(res, m_MessageNamespace)
                     GetOpenApiError()
