@@ -560,6 +560,7 @@ Namespace SdkLibV55.ComSequence
             Catch ex As Exception
             End Try
 
+            Return True
         End Function
 #End Region
     End Class
