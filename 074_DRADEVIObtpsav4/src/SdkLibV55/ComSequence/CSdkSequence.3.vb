@@ -468,8 +468,8 @@ Namespace SdkLibV55.ComSequence
         End If
 
         Dim strStatusMessage As String = Logger.CResourceUtility.GetResourceMessage("WriteTsiSettingMsg")
-        ' The total comes from the first TsiList count and is reused for the TsiConfiguration2
-        ' loop.
+        ' The total comes from the first TsiList count. The TsiConfiguration2 loop uses its own
+        ' count.
         Dim strTotal As String = "/" & CStr(m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiList.Count)
 
         Try
@@ -511,7 +511,7 @@ Namespace SdkLibV55.ComSequence
                 ' as the first loop.
                 If Not m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList(i).Equals(m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList(i)) Then
                     'ステータスメッセージ発生（例:TSI情報の書込み 2/5）
-                    RaiseEvent NowExcutingStatus(strStatusMessage & CStr(i + 1) & strTotal)
+                    RaiseEvent NowExcutingStatus(strStatusMessage & CStr(i + 1) & "/" & CStr(m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Count))
 
                     ' TsiConfiguration2 entries use GetTsi2SettingMessage but the same Tsi
                     ' RequestItem as the first loop.
@@ -562,7 +562,7 @@ Namespace SdkLibV55.ComSequence
             ' Sends one AppReqSetWorkingDaySetting per year and month pair. The first non-ack
             ' returns False and leaves earlier months already written.
             For y As Integer = starty To endy
-                For m As Integer = startm To endm
+                For m As Integer = If(y = starty, startm, 1) To If(y = endy, endm, 12)
                     ' Each request carries only one month, taken from GetMonthlySetting(y, m),
                     ' with Year and Month sent as separate elements.
                     Dim requestMessage As String = Utility.CMessageUtility.GetWorkingDaySettingListMessage(m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.WorkingDaySetting.WorkingDaySettingList.GetMonthlySetting(y, m), m_MessageNamespace)
