@@ -530,6 +530,7 @@ Namespace SdkLibV55.ComSequence
                                 Return False
                             End If
                         Catch ex As Exception
+                            log("Get_SMIME", False)
                         Finally
                             If File.Exists(filename) Then File.Delete(filename)
                         End Try
@@ -605,6 +606,7 @@ Namespace SdkLibV55.ComSequence
                                 Return False
                             End If
                         Catch ex As Exception
+                            log("GetAbbrPhoto", False, CResourceUtility.GetResourceMessage("Photo"))
                         Finally
                             If File.Exists(filename) Then File.Delete(filename)
                         End Try
@@ -677,6 +679,7 @@ Namespace SdkLibV55.ComSequence
                                 Return False
                             End If
                         Catch ex As Exception
+                            log("GetProgramKeySmime", False, programkey.KeyNo)
                         Finally
                             If File.Exists(filename) Then File.Delete(filename)
                         End Try
