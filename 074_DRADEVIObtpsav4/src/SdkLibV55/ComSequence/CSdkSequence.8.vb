@@ -41,7 +41,7 @@ Partial Public MustInherit Class CSdkSequence
             myLogger.XmlLog("WriteNetworkMailReceiveSmtp_Out", xmlResult)
             ' The reply is stored before the ack test so callers can read it after either result.
             ' If Request throws, this line is never reached and m_Response keeps the reply from
-            ' the previous call.
+            ' the previous call; the outer catch clears m_Fault.
             m_Response = xmlResult
             If CMessageUtility.IsAck(xmlResult, m_MessageNamespace) = True Then
                 ' The result entry uses the name WriteNetworkMailReceive, while the XML log
@@ -60,6 +60,8 @@ Partial Public MustInherit Class CSdkSequence
             log("WriteNetworkMailReceive", False)
             Return False
         Catch ex As Exception
+            m_Fault = Nothing
+            myLogger.XmlLog("WriteNetworkMailReceiveSmtp_Out", ex.ToString())
             log("WriteNetworkMailReceive", False)
             Return False
         End Try
