@@ -95,7 +95,8 @@ Partial Public MustInherit Class CSdkSequence
                         End If
                     Else
                         ' Fault parsing errors are swallowed so the item is still logged and False
-                        ' returned. If GetFault throws, m_Fault keeps whatever it held before.
+                        ' returned. If GetFault throws, m_Fault is left empty.
+                        m_Fault = Nothing
                         Try
                             m_Fault = CMessageUtility.GetFault(lstrResponse, Me.m_MessageNamespace)
                             Me.GetOpenApiError()
@@ -270,6 +271,7 @@ Partial Public MustInherit Class CSdkSequence
         Dim auto As Boolean = False
         Dim overWrite As Boolean = True
         Dim lstrNowExecutingStstusMessage As String = CResourceUtility.GetResourceMessage("DeleteTrackMsg")
+        Dim bTrackTypePasswordOnly As Boolean = Me.isTrackTypePasswordOnly()
         Dim lstrCount As String
         ' The collection must not be Nothing. Count is read outside the Try, so the exception
         ' reaches the caller.
@@ -297,11 +299,11 @@ Partial Public MustInherit Class CSdkSequence
                 ' response ack/fault
                 bResult = CMessageUtility.IsAck(lstrResponse, Me.m_MessageNamespace)
                 If bResult Then
-                    Me.log("DeleteTrack", True, objCTrackInfo.TrackSetting.TrackName)
+                    Me.log("DeleteTrack", True, If(bTrackTypePasswordOnly, "****", objCTrackInfo.TrackSetting.TrackName))
                 Else
                     Me.m_Fault = CMessageUtility.GetFault(lstrResponse, Me.m_MessageNamespace)
                     Me.GetOpenApiError()
-                    Me.log("DeleteTrack", False, objCTrackInfo.TrackSetting.TrackName)
+                    Me.log("DeleteTrack", False, If(bTrackTypePasswordOnly, "****", objCTrackInfo.TrackSetting.TrackName))
                     Return False
                 End If
             Next lnLoop
