@@ -197,10 +197,11 @@ Namespace SdkLibV55.ComSequence
                 myLogger.XmlLog("GetPublicUserAuthSetting_Out", retString)
                 m_Response = retString
                 If DRADEVIO.bt.psa.v4.Utility.CMessageUtility.IsAck(retString, m_MessageNamespace) Then
-                    ' The method returns True for any ack, whatever SetPublicUser returned.
+                    ' A reply that SetPublicUser cannot apply is logged as a failure, and the load
+                    ' goes on as for any ack.
                     bRet = DRADEVIO.bt.psa.v4.Utility.CMessageUtility.SetPublicUser(retString, m_MessageNamespace,
                                      m_targetDevice.DeviceDataB02.Authentication.AuthSetting)
-                    log("GetPublicUserAuthSetting", True)
+                    log("GetPublicUserAuthSetting", bRet)
                 Else
 
                     m_Fault = DRADEVIO.bt.psa.v4.Utility.CMessageUtility.GetFault(retString, m_MessageNamespace)
