@@ -34,6 +34,7 @@ Namespace SdkLibV55.PublicInterface
             ' shown without an owner form.
             Application.DoEvents()
             frmProgress.ShowDialog()
+            frmProgress.Dispose()
         End Sub
         '<v1.0.1.0追加>機器設定情報プロパティ　※読み取り専用
         Public ReadOnly Property DeviceManagementInfo() As CDeviceManagementInfo
