@@ -42,6 +42,7 @@ Namespace SdkLibV55.PublicInterface
             Application.DoEvents()
             'フォームの中央表示のため修正 2015.08.09
             frmProgress.ShowDialog(m_ParentForm)
+            frmProgress.Dispose()
 
         End Sub
         ''<v1.0.1.0追加>機器設定情報プロパティ　※読み取り専用
