@@ -70,7 +70,7 @@ Namespace Utility
                         ElseIf "FelicaPrivate".Equals(_CardType) Then
                             sys_authsize = 16
                         ElseIf "Multiple".Equals(_CardType) Then
-                            sys_authsize = &H7FFFFFFF
+                            sys_authsize = 0
                         ElseIf "Android".Equals(_CardType) Then
                             sys_authsize = 16
                         Else
@@ -101,8 +101,9 @@ Namespace Utility
                             ' Fits the decoded bytes to the card's fixed length. Longer data is
                             ' cut and shorter data is padded with zero bytes. For Mifare (4), a
                             ' 6-byte value keeps its first 4 bytes, and a 2-byte value gains two
-                            ' zero bytes. A size of 0 keeps the decoded length; this comes from an
-                            ' unknown card type or from an auth method that matches neither case.
+                            ' zero bytes. A size of 0 keeps the decoded length; this comes from the
+                            ' Multiple card type, an unknown card type or from an auth method that
+                            ' matches neither case.
                             ReDim Preserve sAuthData(sys_authsize - 1)
                         End If
 
@@ -226,6 +227,7 @@ Namespace Utility
             Try
                 'ファイルを読む
                 fs = New System.IO.FileStream(fileName, System.IO.FileMode.Open)
+                If sz = &H7FFFFFFF Then sz = CInt(fs.Length)
                 ' Gives exactly sz bytes. A shorter file leaves the tail as zero bytes, since the
                 ' read count is not checked. An sz of 0 gives an empty array and so an empty
                 ' AuthData.
