@@ -317,40 +317,38 @@ Namespace Utility
                 With serverSetting.FunctionLimit
 
                     .EnableCopy = Nothing
-                    ' Equals throws when a value is Nothing; the Catch below swallows it, and the
-                    ' fields after that point stay unconverted. Values other than All and Off are
-                    ' left as they are.
-                    If .EnableCopy2.Equals("All") Then
+                    ' Values other than All and Off, including Nothing, are left as they are.
+                    If "All".Equals(.EnableCopy2) Then
                         .EnableCopy2 = "true"
-                    ElseIf .EnableCopy2.Equals("Off") Then
+                    ElseIf "Off".Equals(.EnableCopy2) Then
                         .EnableCopy2 = "false"
                     End If
 
                     .EnableScan = Nothing
-                    If .EnableScan2.Equals("All") Then
+                    If "All".Equals(.EnableScan2) Then
                         .EnableScan2 = "true"
-                    ElseIf .EnableScan2.Equals("Off") Then
+                    ElseIf "Off".Equals(.EnableScan2) Then
                         .EnableScan2 = "false"
                     End If
 
                     .EnablePrintSend = Nothing
-                    If .EnablePrintSend2.Equals("All") Then
+                    If "All".Equals(.EnablePrintSend2) Then
                         .EnablePrintSend2 = "true"
-                    ElseIf .EnablePrintSend2.Equals("Off") Then
+                    ElseIf "Off".Equals(.EnablePrintSend2) Then
                         .EnablePrintSend2 = "false"
                     End If
 
                     .EnableFaxSend = Nothing
-                    If .EnableFaxSend2.Equals("All") Then
+                    If "All".Equals(.EnableFaxSend2) Then
                         .EnableFaxSend2 = "true"
-                    ElseIf .EnableFaxSend2.Equals("Off") Then
+                    ElseIf "Off".Equals(.EnableFaxSend2) Then
                         .EnableFaxSend2 = "false"
                     End If
 
                     .EnablePrint = Nothing
-                    If .EnablePrint2.Equals("All") Then
+                    If "All".Equals(.EnablePrint2) Then
                         .EnablePrint2 = "true"
-                    ElseIf .EnablePrint2.Equals("Off") Then
+                    ElseIf "Off".Equals(.EnablePrint2) Then
                         .EnablePrint2 = "false"
                     End If
                 End With
