@@ -140,8 +140,7 @@ Namespace Utility
             ' Without this, whitespace-only text nodes would be dropped when the XML is loaded.
             scanXml.PreserveWhitespace = True
             ' LoadXml sits outside the Try, so a parse failure reaches the caller. A failure
-            ' inside the Try is swallowed, and the method then returns the full serialized
-            ' document rather than the trimmed fragment or "".
+            ' inside the Try is passed on to the caller as well, after the Finally block runs.
             scanXml.LoadXml(ret)
 
             Dim ScanNameSpaceManager _
@@ -236,7 +235,7 @@ Namespace Utility
 
 
             Catch ex As Exception
-
+                Throw
             Finally
 
                 scanXml = Nothing
