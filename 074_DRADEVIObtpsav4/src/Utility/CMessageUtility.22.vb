@@ -410,6 +410,7 @@ Namespace Utility
                 Else
                     ExternalCertificateInfo.ValidEnd.Second = "0"
                 End If
+                bRet = True
             Catch ex As Exception
             End Try
 
@@ -465,6 +466,10 @@ Namespace Utility
                     ' Minute "30" gives 9.5 hours.
                     If sGMTPrepareMinute = "30" Then
                         sGMTPrepareMinute = "5"
+                    ElseIf sGMTPrepareMinute = "45" Then
+                        sGMTPrepareMinute = "75"
+                    ElseIf sGMTPrepareMinute = "15" Then
+                        sGMTPrepareMinute = "25"
                     End If
                     ' EAST subtracts the device offset before the PC offset is added. With EAST,
                     ' Hour "9", Minute "30" and a PC offset of "+01:00", 10:00:00 becomes 10:00 −
