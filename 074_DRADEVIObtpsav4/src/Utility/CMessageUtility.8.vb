@@ -362,6 +362,9 @@ ByRef ProgramKeyCollection As DataObjectV55.Device.Address.CProgramKeyCollection
 
 			'ノードが取得できるか
 			node = xmlDoc.SelectSingleNode("//AuthSetting")
+			If node Is Nothing Then
+				Return False
+			End If
 
 			'Serializerオブジェクトを作成
 			Dim xs As New System.Xml.Serialization.XmlSerializer(GetType(CAuthSetting))
@@ -502,6 +505,9 @@ ByRef ProgramKeyCollection As DataObjectV55.Device.Address.CProgramKeyCollection
 
 			'ノードが取得できるか
 			node = xmlDoc.SelectSingleNode("//AuthDevice")
+			If node Is Nothing Then
+				Return False
+			End If
 
 			'Serializerオブジェクトを作成
 			Dim xs As New System.Xml.Serialization.XmlSerializer(GetType(CAuthDeviceSetting))
