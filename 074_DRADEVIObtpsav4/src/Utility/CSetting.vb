@@ -23,7 +23,7 @@ Public Class CSetting
         Dim port As String = Convert.ToString(reg.GetValue("DevReqPort"))
         ' Empty or non-numeric values are replaced with 51987 and saved, so later reads find a
         ' stored value.
-        If ("".Equals(port)) OrElse (Not IsNumeric(port)) Then
+        If ("".Equals(port)) OrElse (Not Integer.TryParse(port, Nothing)) Then
             port = DEF_CALLBACK_PORT.ToString
             reg.SetValue("DevReqPort", port)
         End If
@@ -40,7 +40,7 @@ Public Class CSetting
     Public Shared Function GetDevReqPortSSL() As Integer
         Dim reg As New CRegistry(REG_SUB_KEY)
         Dim port As String = Convert.ToString(reg.GetValue("DevReqPortSSL"))
-        If ("".Equals(port)) OrElse (Not IsNumeric(port)) Then
+        If ("".Equals(port)) OrElse (Not Integer.TryParse(port, Nothing)) Then
             port = DEF_CALLBACK_PORT_SSL.ToString
             reg.SetValue("DevReqPortSSL", port)
         Else
