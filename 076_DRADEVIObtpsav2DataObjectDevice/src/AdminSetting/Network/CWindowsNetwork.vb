@@ -98,6 +98,7 @@ Namespace AdminSetting.Network
                 .ScanFunction = Me.ScanFunction.Copy()
                 .PrintFunction = Me.PrintFunction.Copy()
                 .Wins = Me.Wins.Copy()
+                .IsEnable = Me.IsEnable
             End With
             Return objNew
         End Function
@@ -118,6 +119,8 @@ Namespace AdminSetting.Network
                 ElseIf Not Me.PrintFunction.Equals(.PrintFunction) Then
                     Return False
                 ElseIf Not Me.Wins.Equals(.Wins) Then
+                    Return False
+                ElseIf Me.IsEnable <> .IsEnable Then
                     Return False
                 End If
             End With
