@@ -476,7 +476,7 @@ Public Class CBackupDeviceManagementInfo
             ' index.
             .KeyIndex = Me.KeyIndex
             .ModelName = Me.ModelName
-            .HostAddress = Me.HostAddress
+            .HostAddress = Me.myHostAddress
             .GroupName = Me.GroupName
             .RegisterName = Me.RegisterName
             .MacAddress = Me.MacAddress
