@@ -100,7 +100,7 @@ Namespace Global.DRADEVIO.bt.psa.v2.Backup.MfpData.DeviceManagement
         Public Function Copy() As CBackupDeviceManagementInfoCollection
             Dim objCollection As CBackupDeviceManagementInfoCollection = New CBackupDeviceManagementInfoCollection()
             For i As Integer = 0 To Count - 1
-                objCollection.Add(Item(i))
+                objCollection.Insert(objCollection.Count, Item(i).Copy)
             Next
 
             Return objCollection
