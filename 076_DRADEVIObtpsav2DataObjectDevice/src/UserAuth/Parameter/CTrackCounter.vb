@@ -163,7 +163,7 @@ Namespace UserAuth.Parameter
         Public Sub SetDefault()
             'Account
             myTrackID = ""
-            myTrackType = ""
+            myTrackType = "Private"
 
             ' New lists are created rather than cleared. A list handed out earlier through a
             ' getter keeps its old entries.
