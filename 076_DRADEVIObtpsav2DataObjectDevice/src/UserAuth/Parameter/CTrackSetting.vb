@@ -226,6 +226,7 @@ Namespace UserAuth.Parameter
             myTrackType = ""
             myTrackName = ""
             myTrackInfo = ""
+            myEnableTrackPassword = "True"
             myTrackPassword = ""
 
 
