@@ -80,7 +80,7 @@ Namespace UserAuth.Parameter
         ''' Copy BwLarge
         ''' </summary>
         ''' <remarks></remarks>
-        Public Const COPY_COUNTER_TYPE_BwLarge As String = "BwLarge "
+        Public Const COPY_COUNTER_TYPE_BwLarge As String = "BwLarge"
         ''' <summary>
         ''' Copy FullColor
         ''' </summary>
