@@ -35,8 +35,8 @@ Namespace V30toV71.Address
             Dim intCnt As Integer = 0
             Dim intRtn As Integer = 0
             With destList
-                ' Nothing is done, and 0 is returned, unless intStartIndex is below Count - 1.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is done, and 0 is returned, unless intStartIndex is below Count.
+                If intStartIndex < .Count Then
                     For intCnt = intStartIndex To .Count - 1
                         ' Records the positions of the slots that may be overwritten. Example:
                         ' Count 5, start 1, items 2 and 4 MODIFIED gives intEditIndex = {2, 4}.
@@ -61,12 +61,12 @@ Namespace V30toV71.Address
                                     , DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended _
                                     , DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.MODIFIED
                                     '送信者が、送信できる送信者のみ更新
-                                    If IsEnableSendMode(source) Then
+                                    If IsEnableSendMode(source) AndAlso intRtn < intEditCnt Then
                                         ' The slot is not Nothing, so ConvertItem fills that
                                         ' object in place. Its EditFlag is replaced by the
                                         ' source's mapped flag. Eligible sources take slots in
-                                        ' order. If there are more of them than collected slots,
-                                        ' intEditIndex(intRtn) throws IndexOutOfRangeException.
+                                        ' order. Once every collected slot is used, the remaining
+                                        ' sources are not written.
                                         ConvertItem(source, .Item(intEditIndex(intRtn)))
                                         intRtn += 1
                                     End If
