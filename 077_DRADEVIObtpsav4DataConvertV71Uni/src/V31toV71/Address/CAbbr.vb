@@ -33,9 +33,9 @@ Public Class CAbbr
         Dim i As Integer
         Dim j As Integer = 0
         Dim sumAbbr As Integer = 0
-        ' Runs only when intStartIndex is below the last index of destList; otherwise nothing is
+        ' Runs only when intStartIndex is at or below the last index of destList; otherwise nothing is
         ' touched and 0 is returned.
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex <= destList.Count - 1 Then
             For i = intStartIndex To destList.Count - 1
                 ' Only slots flagged Add or Edit may be reused; other slots keep their data.
                 Select Case destList.Item(i).EditFlag
@@ -63,6 +63,7 @@ Public Class CAbbr
                                 ' the reused slot.
                                 ConvertItem(source, destList.Item(editIndexList(sumAbbr)))
                                 sumAbbr = sumAbbr + 1
+                                If sumAbbr >= j Then Exit For
                             End If
                     End Select
                 Next
