@@ -53,7 +53,7 @@ Namespace V322toV71.Address
 			Dim i As Integer
 
 			'レジストリの数だけループする
-			If intStartIndex < destList.Count - 1 Then
+			If intStartIndex <= destList.Count - 1 Then
 				For i = intStartIndex To destList.Count - 1
 					Select Case destList.Item(i).EditFlag
 						Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -68,9 +68,8 @@ Namespace V322toV71.Address
 
 				'更新、追加されるS2erv
 				If index > 0 Then
-					' Every eligible source entry needs a slot. If the entries that are not Del
-					' and pass IsEnableSendMode outnumber the collected slots, indexList(s2Index)
-					' goes out of range and throws.
+					' Every eligible source entry needs a slot. Once the collected slots are
+					' used up, the remaining entries are not moved.
 					For Each oSource In sourceList
 						' Edit flags other than the four listed match no case and are skipped
 						' without using a slot.
@@ -81,6 +80,9 @@ Namespace V322toV71.Address
 							   DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
 								 DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
 								If IsEnableSendMode(oSource) = True Then
+									If s2Index >= index Then
+										Exit For
+									End If
 									' The slot entry is not Nothing, since its EditFlag was read
 									' above, so ConvertItem writes into that existing object
 									' instead of creating one.
