@@ -40,9 +40,9 @@ Namespace V34toV71.Address
             Dim aryFreeIndex() As Integer = Nothing
             Dim intAryIndex As Integer = 0
             Dim intCollectionIndex As Integer = 0
-            ' This only runs while intStartIndex is below the last index of destList. Otherwise
+            ' This only runs while intStartIndex is at most the last index of destList. Otherwise
             ' nothing is written and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Collects, in ascending order, the indexes from intStartIndex onward whose entry
                 ' is Free or Del. These are the only slots that may be overwritten.
                 For intIndex As Integer = intStartIndex To destList.Count - 1
@@ -69,7 +69,7 @@ Namespace V34toV71.Address
                                  DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' This is the same send-mode filter as CreateCollection, so group
                                 ' entries never take a slot.
-                                If IsEnableSendMode(source) Then
+                                If IsEnableSendMode(source) AndAlso intCollectionIndex < intAryIndex Then
                                     CAbbr.ConvertItem(source, destList.Item(aryFreeIndex(intCollectionIndex)))
                                     intCollectionIndex += 1
                                 End If
