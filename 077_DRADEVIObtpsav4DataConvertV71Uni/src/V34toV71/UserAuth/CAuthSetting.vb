@@ -341,9 +341,9 @@ Namespace V34toV71.UserAuth
 
             With Server
                 .Index = source.Index
-                ' CBool is used directly here, not ChengeBoolean, so an Entry value CBool cannot
-                ' convert throws instead of becoming False.
-                .IsEntryInfo = CBool(source.Entry)
+                ' ChengeBoolean is used here, so empty Entry text becomes False and text CBool
+                ' cannot parse still throws.
+                .IsEntryInfo = WELTAREL.DataConvertV71.UnityToUnity.V34toV71.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
