@@ -40,7 +40,7 @@ Public Class CAbbr
         Dim EditCount As Integer = 0
         Dim moveCount As Integer = 0
         With destList
-            If (intStartIndex < .Count - 1) Then
+            If (intStartIndex <= .Count - 1) Then
                 For i As Integer = intStartIndex To .Count - 1
                     ' Only Add and Edit entries receive data. Entries with other flags are left
                     ' untouched.
@@ -65,6 +65,7 @@ Public Class CAbbr
                             DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
                                 '次期送信モードが取得できない場合または取得できる次期送信モードが不明の場合
                                 If IsEnableSendMode(abbr) Then
+                                    If moveCount >= EditCount Then Exit For
                                     '項目の移動
                                     ConvertItem(abbr, .Item(AddEditFlagIndex(moveCount)))
                                     ' The counter only advances for converted entries, so an entry
