@@ -54,7 +54,7 @@ Public Class CUser
         ' 設定元の対象要素をその配列番号の要素へ変換して代入する。
 
         With destList
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
                 ' Only slots from intStartIndex to the end are considered. Their indexes are
                 ' recorded in ascending order, so earlier slots are filled first.
                 For i As Integer = intStartIndex To (.Count - 1)
@@ -69,9 +69,8 @@ Public Class CUser
                 Next
                 If intSaveCount > 0 Then
                     ' Sources are matched to recorded slots in collection order: the first
-                    ' matching source goes to the first slot, and so on. There must be at least as
-                    ' many recorded slots as matching sources, or intIndexing is read past its
-                    ' end.
+                    ' matching source goes to the first slot, and so on. Matching sources beyond
+                    ' the recorded slots are not written.
                     For Each oSource In sourceList
                         Select Case oSource.EditFlag
                             Case bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted, bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted, bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -79,6 +78,7 @@ Public Class CUser
                                 ' return value is not needed. Inside it, the slot's
                                 ' AuthUserSetting and AuthCounter are replaced with new objects,
                                 ' and its EditFlag is overwritten with the mapped source flag.
+                                If intSavedCount >= intSaveCount Then Exit For
                                 ConvertItem(oSource, .Item(intIndexing(intSavedCount)), oAppOption)
                                 intSavedCount += 1
                             Case Else
