@@ -61,10 +61,11 @@ Namespace V50toV30
                         e.Authentication.TrackCollection = UserAuth.CTrack.CreateCollection(_DeviceData.Authentication.TrackCollection)
                     End If
                 End If
-                ' If any step throws, the catch falls through and the same object is returned,
-                ' holding only the parts set before the failure.
+                ' If any step throws, the exception is passed on to the caller and no partial
+                ' configuration is returned.
                 Return e
             Catch ex As Exception
+                Throw
             End Try
             Return e
         End Function
