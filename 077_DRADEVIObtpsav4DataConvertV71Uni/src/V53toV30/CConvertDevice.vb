@@ -37,8 +37,8 @@ Namespace V53toV30
                                              As DataObjectV30.Device.CDeviceData
             Dim _DeviceDataV30 As DataObjectV30.Device.CDeviceData = Nothing
             Dim _DeviceDataV30Impl As New DataObjectV30.Device.CDeviceData
-            ' If _DeviceData is Nothing, the first access below throws, and the caller gets an
-            ' object holding only an empty Address.
+            ' If _DeviceData is Nothing, the first access below throws, and the exception reaches
+            ' the caller.
             Try
                 '************************************
                 '* 1. Address
@@ -68,7 +68,7 @@ Namespace V53toV30
                 If Not _DeviceData.Authentication Is Nothing Then
                     _DeviceDataV30Impl.Authentication = New DataObjectV30.Device.CAuthentication
                     ' This is read only when Authentication exists, so a Nothing _AppOption fails
-                    ' here and leaves Authentication holding an empty object.
+                    ' here only in that case.
                     Dim blnIsUserSelect As Boolean = _AppOption.BulkFunctionConvertUserSelect
                     ' AuthSetting is converted without a null check, so a missing source setting
                     ' throws into the Catch.
@@ -88,9 +88,8 @@ Namespace V53toV30
 
                 _DeviceDataV30 = _DeviceDataV30Impl
             Catch ex As Exception
-                ' Any exception is swallowed here. Sections already filled are kept and later ones
-                ' stay unset.
-                _DeviceDataV30 = _DeviceDataV30Impl
+                ' Any exception is passed on to the caller, so no partly filled object is returned.
+                Throw
             End Try
             Return _DeviceDataV30
         End Function
