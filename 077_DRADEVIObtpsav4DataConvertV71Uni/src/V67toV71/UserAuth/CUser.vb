@@ -27,7 +27,7 @@ Namespace V67toV71.UserAuth
 
 		''' <summary>
 		''' Overwrites existing destination entries instead of adding new ones, and returns how many
-		''' were written. The result is 0 when intStartIndex is not below destList.Count - 1 or when
+		''' were written. The result is 0 when intStartIndex is past the last index of destList or when
 		''' no slot qualifies.
 		''' </summary>
 		Public Shared Function MoveCollection(ByVal sourceList As V67Auth.CUserInfoCollection _
@@ -38,7 +38,7 @@ Namespace V67toV71.UserAuth
 			Dim editIndexes() As Integer = Nothing
 			Dim itemCount As Integer = 0
 			Dim index As Integer = 0
-			If (intStartIndex < (destList.Count - 1)) Then
+			If (intStartIndex <= (destList.Count - 1)) Then
 				' First pass: from intStartIndex on, record the positions of destination entries
 				' whose edit flag is 2 or 4. These are the slots that may be reused.
 				For i As Integer = intStartIndex To (destList.Count - 1)
@@ -61,6 +61,9 @@ Namespace V67toV71.UserAuth
 							Case CType(0, V67Common.CEnumDefine.EEditFlag), CType(1, V67Common.CEnumDefine.EEditFlag), CType(3, V67Common.CEnumDefine.EEditFlag)
 								ConvertItem(item, destList(editIndexes(index)), oAppOption, IsMonochrome)
 								index += 1
+								If index >= itemCount Then
+									Exit For
+								End If
 							Case Else
 								'何もしない
 						End Select
