@@ -86,6 +86,8 @@ Public Class CChangeAuthModeWriteLocal
 
         If Me.m_targetDevice Is Nothing Then
             m_ExecuteResult = False
+            RaiseEvent TakEnd()
+            Exit Sub
         End If
 
         'B01のデータを、実データにコピーする。
