@@ -110,7 +110,8 @@ Namespace SdkLibV34.ComSequence
         ''' <summary>
         ''' Returns True only when every step succeeded; most failures set LastError and return
         ''' False. Only the steps inside the Try below get the unlock, logout and log close in
-        ''' Finally; connect, login and the support-function read return without them.
+        ''' Finally; a failed login closes the log, a failed support-function read also logs out,
+        ''' and a failed connect returns without them.
         ''' </summary>
         Public Function WriteDeviceInfo() As Boolean
 
@@ -130,6 +131,7 @@ Namespace SdkLibV34.ComSequence
             'ログイン
             If Not Me.Login() Then
                 LastError = ESDKLIBERROR.LOGIN
+                myLogger.Close()
                 Return False
             End If
             ' A non-zero AFTER_LOGIN_WAIT pauses the thread for that many milliseconds.
@@ -141,6 +143,8 @@ Namespace SdkLibV34.ComSequence
             'DeviceAdminSetting取得
             If Not Me.GetDeviceInfo_SupportFunction() Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()
+                myLogger.Close()
                 Return False
             End If
 
@@ -165,8 +169,10 @@ Namespace SdkLibV34.ComSequence
                 If _AuditLogStatus = EAuditLogStatus.Full Then
                     ' A full audit log stops the transfer. A nearly full one lets the user decide.
                     Dim _cm As New CMessageBox
-                    Me.progressResume()
+                    Me.progressSuspend()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    Me.progressResume()
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 ElseIf _AuditLogStatus = EAuditLogStatus.NearFull Then
                     Dim _cm As New CMessageBox
