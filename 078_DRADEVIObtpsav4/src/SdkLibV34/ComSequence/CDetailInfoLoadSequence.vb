@@ -86,11 +86,13 @@ Namespace SdkLibV34.ComSequence
                         Me.LastError = ESDKLIBERROR.USER_CANCEL
                         '親にキャンセルを伝える必要あり
                         Me.m_LastError = ESDKLIBERROR.USER_CANCEL
+                        frmAdminPasswordInputView.Dispose()
                         Return
                     Else
                         ' The dialog's copy of the device information replaces the current one, so
                         ' the password entered is used from here on.
                         m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
+                        frmAdminPasswordInputView.Dispose()
                     End If
                     Call progressResume()
                 End If
@@ -175,6 +177,7 @@ Namespace SdkLibV34.ComSequence
                 Me.m_LastError = ESDKLIBERROR.USER_CANCEL
                 '親にキャンセルを伝える必要あり
             Catch ex As Exception
+                If Not Me.m_ExecuteResult AndAlso Me.m_LastError = ESDKLIBERROR.NO_ERROR Then Me.m_LastError = ESDKLIBERROR.UNKNOWN
 
             Finally
                 ' The end event and 100 percent are raised on every exit path, including cancels
@@ -249,10 +252,12 @@ Namespace SdkLibV34.ComSequence
                         If myDialogResult = Windows.Forms.DialogResult.Cancel Then
                             Call progressResume()
                             Me.LastError = ESDKLIBERROR.USER_CANCEL
+                            frmCommunicationSetting.Dispose()
                             Return False
                         Else
                             Call progressResume()
                             m_DeviceManagementInfo = frmCommunicationSetting.DeviceManagementInfoData
+                            frmCommunicationSetting.Dispose()
                             If Not Connect(m_DeviceManagementInfo) Then
                                 Me.LastError = ESDKLIBERROR.CONNECT
                                 Return False
@@ -298,6 +303,7 @@ Namespace SdkLibV34.ComSequence
                         Else
                             Call progressResume()
                             Me.LastError = ESDKLIBERROR.USER_CANCEL
+                            frmSSLWarning.Dispose()
                             Return False
                         End If
                         frmSSLWarning.Dispose()
@@ -313,6 +319,7 @@ Namespace SdkLibV34.ComSequence
                         frmSSLNone_Warning.ModelName = m_DeviceManagementInfo.ModelName
 
                         Call m_ParentForm.Invoke(New showMessageDelegate(AddressOf ShowSSLNone_WarningMessage))
+                        frmSSLNone_Warning.Dispose()
 
                         ' Without SSL, the user must answer OK to go on.
                         If myDialogResult <> System.Windows.Forms.DialogResult.OK Then
@@ -343,9 +350,11 @@ Namespace SdkLibV34.ComSequence
                             Call progressResume()
                             Me.LastError = ESDKLIBERROR.USER_CANCEL
                             '親にキャンセルを伝える必要あり
+                            frmAdminPasswordInputView.Dispose()
                             Return False
                         Else
                             m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
+                            frmAdminPasswordInputView.Dispose()
                         End If
                         Call progressResume()
                     End If
@@ -530,7 +539,7 @@ Namespace SdkLibV34.ComSequence
 
         Public Property Parent() As System.Windows.Forms.Form Implements IComExecutable.Parent
             Get
-                Return System.Windows.Forms.Form.ActiveForm
+                Return m_ParentForm
             End Get
             Set(ByVal Value As System.Windows.Forms.Form)
                 m_ParentForm = Value
@@ -619,7 +628,7 @@ Namespace SdkLibV34.ComSequence
             Me.LastError = ESDKLIBERROR.NO_ERROR
 
             Try
-                ' This follows the same connection and password dialog steps as LoadDeviceInfo,
+                ' This follows the same connection, SSL and password dialog steps as LoadDeviceInfo,
                 ' but no data is read.
                 If Not Connect(m_DeviceManagementInfo) Then
                     If COapError.PasswordMismatch.Equals(Me.m_Fault.detail.Result.ErrorDetails) Then
@@ -631,10 +640,12 @@ Namespace SdkLibV34.ComSequence
                         If myDialogResult = Windows.Forms.DialogResult.Cancel Then
                             Call progressResume()
                             Me.LastError = ESDKLIBERROR.USER_CANCEL
+                            frmCommunicationSetting.Dispose()
                             Return False
                         Else
                             Call progressResume()
                             m_DeviceManagementInfo = frmCommunicationSetting.DeviceManagementInfoData
+                            frmCommunicationSetting.Dispose()
                             If Not Connect(m_DeviceManagementInfo) Then
                                 Me.LastError = ESDKLIBERROR.CONNECT
                                 Return False
@@ -648,6 +659,52 @@ Namespace SdkLibV34.ComSequence
 
 
                 'config
+
+                If m_ConfirmSsl Then
+                    If m_DeviceManagementInfo.OpenApiInfo.SSLOn = True Then
+                        'SSLのウォーニング表示
+                        frmSSLWarning = New Gui.FSSLWarning
+                        myDialogResult = DialogResult.None
+                        Call progressSuspend()
+                        frmSSLWarning.DeviceName = m_DeviceManagementInfo.RegisterName
+                        frmSSLWarning.DeviceIPAddress = m_DeviceManagementInfo.HostAddress
+                        frmSSLWarning.ModelName = m_DeviceManagementInfo.ModelName
+                        frmSSLWarning.GroupName = m_DeviceManagementInfo.GroupName
+                        m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Issuer = m_Req.Certificate.Issuer
+                        m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Subject = m_Req.Certificate.Subject
+                        m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Validity.notBefore = m_Req.Certificate.GetEffectiveDateString
+                        m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Validity.notAfter = m_Req.Certificate.GetExpirationDateString
+                        frmSSLWarning.Issuer = m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Issuer
+                        frmSSLWarning.Subject = m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Subject
+                        frmSSLWarning.Term = m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Validity.GetTerm()
+                        Call m_ParentForm.Invoke(New showMessageDelegate(AddressOf showSSLFrmMessage))
+                        frmSSLWarning.Dispose()
+                        frmSSLWarning = Nothing
+                        Call progressResume()
+                        If myDialogResult = DialogResult.Yes Then
+                            '接続できたことなので、以降の操作に置いてSSLチェックを行わない
+                            m_DeviceManagementInfo.OpenApiInfo.ConfirmedSsl = True
+                        Else
+                            Me.LastError = ESDKLIBERROR.USER_CANCEL
+                            Return False
+                        End If
+                    Else
+                        Call progressSuspend()
+                        frmSSLNone_Warning = New Gui.FSSLNone
+                        myDialogResult = DialogResult.None
+                        frmSSLNone_Warning.RegisterName = m_DeviceManagementInfo.RegisterName
+                        frmSSLNone_Warning.IpAddress = m_DeviceManagementInfo.HostAddress
+                        frmSSLNone_Warning.GroupName = m_DeviceManagementInfo.GroupName
+                        frmSSLNone_Warning.ModelName = m_DeviceManagementInfo.ModelName
+                        Call m_ParentForm.Invoke(New showMessageDelegate(AddressOf ShowSSLNone_WarningMessage))
+                        frmSSLNone_Warning.Dispose()
+                        Call progressResume()
+                        If myDialogResult <> System.Windows.Forms.DialogResult.OK Then
+                            Me.LastError = ESDKLIBERROR.USER_CANCEL
+                            Return False
+                        End If
+                    End If
+                End If
 
                 For i As Integer = 0 To 1
                     If Login() Then
@@ -666,9 +723,11 @@ Namespace SdkLibV34.ComSequence
                             Call progressResume()
                             Me.LastError = ESDKLIBERROR.USER_CANCEL
                             '親にキャンセルを伝える必要あり
+                            frmAdminPasswordInputView.Dispose()
                             Return False
                         Else
                             m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
+                            frmAdminPasswordInputView.Dispose()
                         End If
                         Call progressResume()
                     End If
@@ -682,6 +741,7 @@ Namespace SdkLibV34.ComSequence
             Catch ex As Exception
 
                 'エラー処理
+                If Me.m_LastError = ESDKLIBERROR.NO_ERROR Then Me.m_LastError = ESDKLIBERROR.UNKNOWN
             Finally
                 Try
                     Call Logout()
