@@ -388,11 +388,15 @@ Namespace SdkLibV34.ComSequence
         End Function
 
         ''' <summary>
-        ''' The file must load and hold at least one MFP entry, because none of the checks made in
-        ''' GetDeviceData are made here. The stored Device is returned without Copy.
+        ''' A file that fails to load returns Nothing; otherwise it must hold at least one MFP entry,
+        ''' because the other checks made in GetDeviceData are not made here. The stored Device is
+        ''' returned without Copy.
         ''' </summary>
         Public Shared Function ImportLocalFile(_FileName As String, cryptoKey As String) As CDevice
             Dim mfpBackupContainer As BackupV34.CCommonBackupContainer = BackupV34.CBackupDataFactory.LoadFromFileWithCrypto(_FileName, cryptoKey)
+            If mfpBackupContainer Is Nothing Then
+                Return Nothing
+            End If
             Return mfpBackupContainer.MfpDataList(0).IntegratedMfpData.Device
         End Function
     End Class
