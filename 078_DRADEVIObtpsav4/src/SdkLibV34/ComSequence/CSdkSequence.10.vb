@@ -486,6 +486,7 @@ Namespace SdkLibV34.ComSequence
                 m_Response = resXML
 
                 If CMessageUtility.IsAck(resXML, m_MessageNamespace) = True Then
+                    curstep = m_targetDevice.DeviceData.Authentication.TrackCollection.Count
                     log("SetPackageData", True, GetMessageResource("TrackSetting"))
                 Else
                     '	エラー時  - 内部でログの設定を行う
