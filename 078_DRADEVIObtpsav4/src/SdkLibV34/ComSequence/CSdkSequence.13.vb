@@ -519,6 +519,7 @@ Namespace SdkLibV34.ComSequence
 
                 ' An exception returns False without setting m_Fault or calling GetOpenApiError,
                 ' so m_Fault may still hold an earlier fault from another request.
+                myLogger.XmlLog("GetNetworkSetting_AppleTalk_Exception", ex.ToString())
                 Return False
 
             End Try
