@@ -659,12 +659,11 @@ Partial Public MustInherit Class CSdkSequence
             m_Response = res
 
             If IsAck(res, m_MessageNamespace) Then
-                ' Success is logged before the setter runs, so the log can show success while the
-                ' method still returns False.
-                log("GetWeeklyTimerSetting", True)
+                ' Success is logged only after the setting has been stored.
                 If Not SetWeeklyTimer(res, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.WeeklyTimer) Then
                     Return False
                 End If
+                log("GetWeeklyTimerSetting", True)
             Else
                 m_Fault = GetFault(res, m_MessageNamespace)
                 GetOpenApiError()
