@@ -53,7 +53,7 @@ Namespace SdkLibV34.ComSequence
         ''' <summary>
         ''' Removes the first element named by deleteTag, with its content and closing tag. The
         ''' closing tag is made by inserting "/" after the first character, so deleteTag must start
-        ''' with "&lt;" by then. An empty xmlString throws in Substring.
+        ''' with "&lt;" by then. An empty deleteTag throws in Substring.
         ''' </summary>
         Public Function delTag(ByVal xmlString As String, ByVal deleteTag As String) As String
             Dim startIndex As Integer = 0
@@ -61,7 +61,7 @@ Namespace SdkLibV34.ComSequence
             Dim s As String = ""
 
             '1文字目が<でない場合は<>文字列を作成
-            If xmlString.Substring(0, 1) <> "<" Then
+            If deleteTag.Substring(0, 1) <> "<" Then
                 deleteTag = "<" & deleteTag & ">"
             End If
 
@@ -553,25 +553,28 @@ Exit_Function:
                         Dim ret As String
 
                         Dim isAttachMode As Boolean = True
-
-                        ' ログ出力
-                        myLogger.XmlLog("WriteUserAuthData_with_UserInfoCollection_In", MaskAuthKeyForLog(appName))
-
-                        ' リクエストの発行
-                        ret = m_Req.Request("AppReqSetUserAuthData", retryCount, retryInterval, appName, authDataFilePath, isAttachMode)
-
-                        ' ログ出力
-                        myLogger.XmlLog("WriteUserAuthData_with_UserInfoCollection_Out", ret)
-
-                        m_Response = ret
-                        ' The temporary file is deleted before the reply is checked, whether the
-                        ' write succeeded or not. A failed delete is ignored so it cannot turn a
-                        ' successful write into a failure.
                         Try
-                            If IO.File.Exists(authDataFilePath) Then
-                                IO.File.Delete(authDataFilePath)
-                            End If
-                        Catch ex As Exception
+
+                            ' ログ出力
+                            myLogger.XmlLog("WriteUserAuthData_with_UserInfoCollection_In", MaskAuthKeyForLog(appName))
+
+                            ' リクエストの発行
+                            ret = m_Req.Request("AppReqSetUserAuthData", retryCount, retryInterval, appName, authDataFilePath, isAttachMode)
+
+                            ' ログ出力
+                            myLogger.XmlLog("WriteUserAuthData_with_UserInfoCollection_Out", ret)
+
+                            m_Response = ret
+                        Finally
+                            ' The temporary file is deleted before the reply is checked, whether the
+                            ' write succeeded or not. A failed delete is ignored so it cannot turn a
+                            ' successful write into a failure.
+                            Try
+                                If IO.File.Exists(authDataFilePath) Then
+                                    IO.File.Delete(authDataFilePath)
+                                End If
+                            Catch ex As Exception
+                            End Try
                         End Try
 
                         If CMessageUtility.IsAck(ret, m_MessageNamespace) Then
