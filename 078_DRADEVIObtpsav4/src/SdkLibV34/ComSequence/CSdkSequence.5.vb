@@ -465,7 +465,7 @@ Namespace SdkLibV34.ComSequence
 
                 If CMessageUtility.IsAck(resp, m_MessageNamespace) Then
                     result = CMessageUtility.SetPublicUser(resp, m_MessageNamespace, m_targetDevice.DeviceDataB02.Authentication.AuthSetting)
-                    log("GetPublicUserAuthSetting", True)
+                    log("GetPublicUserAuthSetting", result)
                 Else
                     m_Fault = CMessageUtility.GetFault(resp, m_MessageNamespace)
                     GetOpenApiError()
@@ -542,6 +542,7 @@ Namespace SdkLibV34.ComSequence
                                 Return False
                             End If
                         Catch ex As Exception
+                            log("GetUserAuthData", False, i)
                         Finally
 
                         End Try
