@@ -360,7 +360,7 @@ Namespace SdkLibV34.ComSequence
 
             Dim user As CUserInfo
             Dim userOrg As CUserInfo
-            Dim filename As String
+            Dim filename As String = Nothing
             Try
                 For i As Integer = 0 To m_targetDevice.DeviceData.Authentication.UserCollection.Count - 1
                     user = m_targetDevice.DeviceData.Authentication.UserCollection(i)
@@ -458,6 +458,13 @@ Namespace SdkLibV34.ComSequence
                 Return False
             Finally
                 executedCount = successCount
+                Try
+                    If filename IsNot Nothing AndAlso System.IO.File.Exists(filename) Then
+                        System.IO.File.Delete(filename)
+                    End If
+                Catch ex As Exception
+                    '特にエラー処理しない
+                End Try
             End Try
 
             Return True
