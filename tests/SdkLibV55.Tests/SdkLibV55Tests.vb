@@ -101,4 +101,33 @@ Public Class SdkLibV55Tests
         Assert.Equal({"Sales", "Helpdesk", "Accounts"}, Names(Load(NewDeviceInfo("12345678")).Device.DeviceDataB02))
     End Sub
 
+    <Fact>
+    Public Sub BulkCopySourceTaskGivesEveryOlderVersionAndNoEmptySlot()
+        ' A bulk copy source whose address book comes from the device's saved file: the task starts from it and asks
+        ' the device nothing. Function plug-ins read every entry of DeviceDataList (the wizard's AbbrCount) and look
+        ' one up by key with GetDevice, which gives Nothing for a key it does not hold.
+        Dim info As CDeviceManagementInfo = NewDeviceInfo("12345678")
+        info.LocalFileName = "source.bin"
+        Dim dataFolder As String = m_Folder & Path.DirectorySeparatorChar
+        Dim loaded As CDevice = Load(info).Device
+        loaded.DeviceData = loaded.DeviceDataB02.Copy()
+        info.LoadConfigList.Clear()
+        info.LoadConfigList.Add(New CLoadConfig(CEnumDefine.EFunction.BasicInfo) With {.DoLoad = False})
+        info.LoadConfigList.Add(New CLoadConfig(CEnumDefine.EFunction.Authentication) With {.DoLoad = False})
+        info.LoadConfigList.Add(New CLoadConfig(CEnumDefine.EFunction.Address) With {.DoLoad = True, .LoadOption = CEnumDefine.ELoadOption.FromFile})
+        Assert.True(CLocalFileConctol.WriteToLocalFile(loaded, info, dataFolder, "key"))
+        Dim task As New DRADEVIO.bt.psa.v4.SdkLibV55.ExecutableTask.CBulkCopySourceDeviceLoadTask(m_Folder, "bulkcopy.log", dataFolder, "key")
+        task.DeviceManagementInfo = info
+        Dim list As DRADEVIO.bt.psa.v2.DataObject.IDevice() = Nothing
+        OnUiThread(Sub()
+                       task.Execute()
+                       list = task.DeviceDataList
+                   End Sub)
+
+        Assert.True(task.ExecuteResult, task.ErrorCode.ToString())
+        Assert.Equal({"Sales", "Support", "Accounts"}, Names(CType(list(0), CDevice).DeviceDataB02))
+        Assert.All(list, Sub(device) Assert.NotNull(device))
+        Assert.Null(task.GetDevice("no such device"))
+    End Sub
+
 End Class

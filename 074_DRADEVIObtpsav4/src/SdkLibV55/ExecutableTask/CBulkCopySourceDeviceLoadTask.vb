@@ -67,6 +67,7 @@ Namespace SdkLibV55.ExecutableTask
                     If Me.m_targetDevice Is Nothing Then
                         Load = False
                         Me.m_ExecuteResult = False
+                        Me.m_targetDevice = New CDevice
                     Else
                         Load = True
                         Me.m_ExecuteResult = True
@@ -153,6 +154,7 @@ Namespace SdkLibV55.ExecutableTask
                         ' exit, so the parent form is never left disabled.
                         Me.progressSuspend()
                         If CommunicationSettingView.ShowDialog(Me.m_Parent) = Windows.Forms.DialogResult.Cancel Then
+                            CommunicationSettingView.Dispose()
                             Me.progressResume()
                             Me.LastError = CSdkSequence.ESDKLIBERROR.USER_CANCEL
                             Return False
@@ -161,6 +163,7 @@ Namespace SdkLibV55.ExecutableTask
                         ' The dialog may return a changed management info object. It replaces the
                         ' one used for every later step.
                         Me.m_DeviceManagementInfo = CommunicationSettingView.DeviceManagementInfoData
+                        CommunicationSettingView.Dispose()
                         If Not Me.Connect(Me.m_DeviceManagementInfo) Then
                             Me.LastError = CSdkSequence.ESDKLIBERROR.CONNECT
                             Return False
@@ -191,6 +194,7 @@ Namespace SdkLibV55.ExecutableTask
                         ' with it back to the caller.
                         Me.m_DeviceManagementInfo.OpenApiInfo.ConfirmedSsl = True
                     Else
+                        sslWarning.Dispose()
                         Me.progressResume()
                         Me.LastError = CSdkSequence.ESDKLIBERROR.USER_CANCEL
                         Return False
@@ -207,10 +211,12 @@ Namespace SdkLibV55.ExecutableTask
                     SSLNone.GroupName = Me.m_DeviceManagementInfo.GroupName
                     SSLNone.ModelName = Me.m_DeviceManagementInfo.ModelName
                     If SSLNone.ShowDialog(Me.m_Parent) <> Windows.Forms.DialogResult.OK Then
+                        SSLNone.Dispose()
                         Me.progressResume()
                         Me.LastError = CSdkSequence.ESDKLIBERROR.USER_CANCEL
                         Return False
                     End If
+                    SSLNone.Dispose()
                     Me.progressResume()
                 End If
                 ' The loop makes at most two login attempts. The password dialog appears only
@@ -229,11 +235,13 @@ Namespace SdkLibV55.ExecutableTask
                         AdminPasswordInputView.DeviceManagementInfo = Me.m_DeviceManagementInfo
                         Me.progressSuspend()
                         If AdminPasswordInputView.ShowDialog(Me.m_Parent) = Windows.Forms.DialogResult.Cancel Then
+                            AdminPasswordInputView.Dispose()
                             Me.progressResume()
                             Me.LastError = CSdkSequence.ESDKLIBERROR.USER_CANCEL
                             Return False
                         End If
                         Me.m_DeviceManagementInfo = AdminPasswordInputView.DeviceManagementInfo
+                        AdminPasswordInputView.Dispose()
                         Me.progressResume()
                     End If
                 Next
@@ -297,7 +305,7 @@ Namespace SdkLibV55.ExecutableTask
                 End If
                 Return True
             Catch ex As Exception
-
+                Me.m_ErrorCode = IExecutableTask.EErrorCode.ERROR_OTHER
             Finally
                 Try
                     RaiseEvent NextProgress(100)
@@ -441,7 +449,7 @@ Namespace SdkLibV55.ExecutableTask
                 ' The list is built once and cached. Later reads return the same array even if
                 ' m_ResultDevice changes, until the setter replaces it.
                 If (Me.m_DeviceDataList Is Nothing) Then
-                    ReDim Me.m_DeviceDataList(21)
+                    ReDim Me.m_DeviceDataList(20)
                     ' Index 0 holds a V55 copy, and indices 1 to 20 hold progressively older
                     ' formats. Slot order is the order GetDevice searches.
                     Me.m_DeviceDataList(0) = Me.m_ResultDevice.Copy
