@@ -1732,9 +1732,9 @@ Namespace SdkLibV55.ComSequence
                         System.Threading.Thread.Sleep(3 * 1000)
                     End If
                 Next
-                ' Here, as in WriteAuthDataByPackage, a countdown that runs out without a
-                ' last-file report is treated as failure.
-                Return m_PackageWriteResult
+                ' Here, as in WriteAuthDataByPackage, a wait that ends without a last-file report
+                ' is treated as failure.
+                Return m_PackageWriteResult AndAlso Me.m_ReceivedRptCallback
 
             Catch ex As Exception
                 Return False
@@ -2041,8 +2041,9 @@ Namespace SdkLibV55.ComSequence
 
                 Next
 
-                ' A timeout fails the write before any counter is cleared.
-                If isTimeout Then
+                ' A timeout, or a wait that ends without the last-file report, fails the write
+                ' before any counter is cleared.
+                If isTimeout OrElse Not Me.m_ReceivedRptCallback Then
                     Return False
                 End If
 
