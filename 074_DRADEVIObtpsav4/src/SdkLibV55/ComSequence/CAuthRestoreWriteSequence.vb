@@ -340,24 +340,25 @@ Namespace SdkLibV55.ComSequence
                     Dim oMes As DRADEVIO.bt.psa.v4.SdkLibV55.Gui.Utility.CMessageBox
                     oMes = New DRADEVIO.bt.psa.v4.SdkLibV55.Gui.Utility.CMessageBox()
 
-                    RaiseEvent PauseProgress(True)
-                    DRADEVIO.bt.psa.v4.SdkLibV55.Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
                     RaiseEvent PauseProgress(False)
+                    DRADEVIO.bt.psa.v4.SdkLibV55.Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    RaiseEvent PauseProgress(True)
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 ElseIf auditLogStatus = EAuditLogStatus.NearFull Then
                     'ログがもう少しでフルになります。
                     Dim oMes As DRADEVIO.bt.psa.v4.SdkLibV55.Gui.Utility.CMessageBox
                     oMes = New DRADEVIO.bt.psa.v4.SdkLibV55.Gui.Utility.CMessageBox()
 
-                    RaiseEvent PauseProgress(True)
+                    RaiseEvent PauseProgress(False)
                     ' With a near-full audit log the user chooses. Answering No ends the restore
                     ' as a user cancel.
                     If DRADEVIO.bt.psa.v4.SdkLibV55.Gui.Utility.CMessageBox.ShowYesNoWarning(m_Parent, "WARNING_LOG_NEARFULL") = DialogResult.No Then
-                        RaiseEvent PauseProgress(False)
+                        RaiseEvent PauseProgress(True)
                         LastError = ESDKLIBERROR.USER_CANCEL
                         Return False
                     End If
-                    RaiseEvent PauseProgress(False)
+                    RaiseEvent PauseProgress(True)
                 End If
 
                 RaiseEvent NextProgress(40)

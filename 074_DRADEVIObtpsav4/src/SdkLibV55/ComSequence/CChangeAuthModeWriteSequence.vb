@@ -149,8 +149,10 @@ Namespace SdkLibV55.ComSequence
                 End If
                 If auditLogStatus = EAuditLogStatus.Full Then
                     Dim msg As New CMessageBox
-                    Me.progressResume()
+                    Me.progressSuspend()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    Me.progressResume()
+                    Me.LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 End If
                 If auditLogStatus = EAuditLogStatus.NearFull Then

@@ -161,8 +161,10 @@ Namespace SdkLibV55.ComSequence
                 ' anything on the device changes.
                 If AuditLogStatus = CSdkSequence.EAuditLogStatus.Full Then '2:ForbidOps FULL
                     Dim mb As New CMessageBox
-                    progressResume()
+                    progressSuspend()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    progressResume()
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     Return False 'progress is still running,It will be closed by progress
                 End If
 

@@ -244,12 +244,14 @@ Namespace SdkLibV55.ComSequence
                     LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 End If
-                ' A full log stops the job with no prompt. progressResume re-enables the parent
-                ' even though nothing suspended it.
+                ' A full log stops the job with no prompt. The parent stays disabled while the
+                ' error is shown.
                 If mAuditLogStatus = EAuditLogStatus.Full Then
                     Dim m As New DRADEVIO.bt.psa.v4.SdkLibV55.Gui.Utility.CMessageBox
-                    Me.progressResume()
+                    Me.progressSuspend()
                     DRADEVIO.bt.psa.v4.SdkLibV55.Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    Me.progressResume()
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 ElseIf mAuditLogStatus = EAuditLogStatus.NearFull Then
                     Dim m As New DRADEVIO.bt.psa.v4.SdkLibV55.Gui.Utility.CMessageBox

@@ -635,8 +635,10 @@ Public Class CSuperRestoreSequence
             ' message, with no choice.
             If auditLogStatus = EAuditLogStatus.Full Then
                 Dim cmb As New Gui.Utility.CMessageBox
-                progressResume()
+                progressSuspend()
                 Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                progressResume()
+                LastError = ESDKLIBERROR.USER_CANCEL
                 m_result = False
                 Exit Sub
             End If
