@@ -93,6 +93,8 @@ Public Class CAuthRestoreWriteLocal
         '対象デバイス未指定
         If Me.m_targetDevice Is Nothing Then
             Me.m_ExecuteResult = False
+            RaiseEvent TakEnd()
+            Return
         End If
         ' The result starts as a copy of the target taken before any write, so on failure it holds
         ' the unchanged device.

@@ -45,6 +45,8 @@ Namespace SdkLibV55.ComSequence
             RaiseEvent NextProgress(10)
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Return
             End If
 
             '返却用にコピー
