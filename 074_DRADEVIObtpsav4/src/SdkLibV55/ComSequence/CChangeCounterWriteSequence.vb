@@ -388,7 +388,9 @@ Namespace SdkLibV55.ComSequence
                 ret = True
 
             Catch ex As Exception
-
+                If LastError = ESDKLIBERROR.NO_ERROR AndAlso System.IO.File.Exists(fileName) Then
+                    LastError = ESDKLIBERROR.SET_AUTHSETTING
+                End If
             Finally
                 ' Cleanup errors are swallowed so they cannot replace the result of the write.
                 Try
