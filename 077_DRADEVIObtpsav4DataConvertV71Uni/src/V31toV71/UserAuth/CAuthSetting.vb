@@ -368,9 +368,7 @@ Namespace V31toV71.UserAuth
             sConvertData = New DataObjectV71.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With sConvertData
                 .Index = source.Index
-                ' CBool is applied directly, so Entry gets none of the empty-string handling that
-                ' ChengeBoolean gives.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
