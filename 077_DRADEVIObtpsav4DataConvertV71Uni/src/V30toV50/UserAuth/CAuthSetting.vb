@@ -341,7 +341,7 @@ Namespace V30toV50.UserAuth
 
 			With serverInfoList
 				.Index = source.Index
-				.IsEntryInfo = CBool(source.Entry)
+				.IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
 				.ServerType = "ActiveDirectory"
 				.ServerName = source.ActiveDirectoryDomain
 

@@ -315,14 +315,12 @@ Namespace V30toV71.UserAuth
         End Function
 
         ''' <summary>
-        ''' Turns an extra domain into a server-list entry that keeps the domain's own Index. Entry
-        ''' goes through CBool rather than ChengeBoolean, so an empty Entry throws instead of giving
-        ''' False.
+        ''' Turns an extra domain into a server-list entry that keeps the domain's own Index.
         ''' </summary>
         Public Shared Function ConvertList(ByVal source As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter.CAuthenticationServerInfo
             Dim item As DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter.CAuthenticationServerInfo = New v4.DataObjectV71.Device.UserAuth.Parameter.CAuthenticationServerInfo With {
                         .Index = source.Index,
-                        .IsEntryInfo = CBool(source.Entry),
+                        .IsEntryInfo = UnityToUnity.V30toV71.Common.CCommon.ChengeBoolean(source.Entry),
                         .ServerType = "ActiveDirectory",
                         .ServerName = source.ActiveDirectoryDomain
                         }

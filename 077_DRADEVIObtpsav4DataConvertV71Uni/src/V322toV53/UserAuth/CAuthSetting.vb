@@ -371,8 +371,7 @@ Namespace V322toV53.UserAuth
       Dim dest As New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
       With dest
         .Index = source.Index
-        ' Entry goes through CBool directly, not ChengeBoolean.
-        .IsEntryInfo = CBool(source.Entry)
+        .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
         ' Domain list entries are always typed ActiveDirectory and keep the source Index.
         .ServerType = "ActiveDirectory"
         .ServerName = source.ActiveDirectoryDomain

@@ -326,12 +326,11 @@ Namespace V322toV71.UserAuth
         End Function
 
         ''' <summary>
-        ''' Turns one domain-list item into a server entry and keeps the item's own Index. If Entry
-        ''' is text, CBool throws when that text is neither Boolean nor numeric.
+        ''' Turns one domain-list item into a server entry and keeps the item's own Index.
         ''' </summary>
         Public Shared Function ConvertList(ByVal source As CActiveDirectoryDomainInfo) As OUserAuth.Parameter.CAuthenticationServerInfo
             Dim objInfo As New OUserAuth.Parameter.CAuthenticationServerInfo With {.Index = source.Index,
-                                                                                   .IsEntryInfo = CBool(source.Entry),
+                                                                                   .IsEntryInfo = ChengeBoolean(source.Entry),
                                                                                    .ServerType = "ActiveDirectory",
                                                                                    .ServerName = source.ActiveDirectoryDomain}
             objInfo.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

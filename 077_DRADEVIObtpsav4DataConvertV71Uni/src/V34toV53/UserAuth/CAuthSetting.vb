@@ -336,10 +336,9 @@ Public Class CAuthSetting
         dest = New V53Param.CAuthenticationServerInfo
 
         With dest
-            ' Index follows the source entry, not the position in the list. CBool on Entry has
-            ' none of ChengeBoolean's empty-text fallback.
+            ' Index follows the source entry, not the position in the list.
             .Index = source.Index
-            .IsEntryInfo = CBool(source.Entry)
+            .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
