@@ -161,15 +161,11 @@ Namespace V60toV611.UserAuth
                     End With
 
                     With .FunctionLimit
-                        ' These five come from AuthMode.ServerSetting.FunctionLimit, not from
-                        ' PublicUserSetting. The public user therefore gets the server-setting
-                        ' values for print, scan, print-send, copy and fax-send. The remaining
-                        ' flags come from the public user's own FunctionLimit.
-                        .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-                        .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-                        .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-                        .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                        .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                        .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+                        .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+                        .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+                        .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+                        .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
                         'Scan To Box制限
                         .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
                         .EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput

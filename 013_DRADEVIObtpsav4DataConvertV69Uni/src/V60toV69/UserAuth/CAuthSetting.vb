@@ -170,13 +170,11 @@ Namespace V60toV69.UserAuth
 					'機能制限
 					With .FunctionLimit
 						'Disable時にCreateされるのは、一元上ありえない するButtonからだけだから
-						.EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-						.EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-						.EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-						.EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-						.EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
-						' From here the flags come from PublicUserSetting. The five Enable values
-						' above are taken from AuthMode.ServerSetting.FunctionLimit instead.
+						.EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+						.EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+						.EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+						.EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+						.EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
 						.IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
 						.EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput
 						.IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
