@@ -35,4 +35,50 @@ Public Class V71ConvertTests
         Assert.Equal("bob", v20Data.Authentication.UserCollection(1).AuthUserSetting.UserName)
     End Sub
 
+    <Fact>
+    Public Sub ThePublicUserKeepsItsOwnLimitsFromV60()
+        Dim opt As New CAppOption
+        Dim v60Data = DRADEVIO.bt.psa.v4.DataConvertV60.UnityToUnity.V20toV60.CConvertDevice.DataDatatoV60(V23ConvertTests.NewV20Data(), opt, False)
+        v60Data.Authentication.AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableScan = "True"
+        v60Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan = "False"
+
+        Dim v71User = V60toV71.CConvertDevice.DataDatatoV71(v60Data, opt, False).Authentication.AuthSetting.PublicUserSetting
+        Assert.Equal("False", v71User.FunctionLimit.EnableScan)
+    End Sub
+
+    <Fact>
+    Public Sub ActiveDirectoryDomainWithEmptyEntryConvertsUnregisteredFromV31()
+        Dim v31Data = DRADEVIO.bt.psa.v3.DataConvertV31.UnityToUnity.V30toV31.CConvertDevice.DataDataToV31(V31ConvertTests.NewV30Data())
+        v31Data.Authentication.AuthSetting.AuthMode.AuthType = "Server"
+        Dim server = v31Data.Authentication.AuthSetting.AuthMode.ServerSetting
+        server.ServerType = "ActiveDirectory"
+        server.ActiveDirectoryDomainInfoList.Add(New DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo With {.Index = "2", .Entry = "", .ActiveDirectoryDomain = "branch.example"})
+
+        Dim servers = V31toV71.CConvertDevice.DataDatatoV71(v31Data, New CAppOption).Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList
+        Assert.Equal("branch.example", servers(1).ServerName)
+        Assert.False(servers(1).IsEntryInfo)
+    End Sub
+
+    <Fact>
+    Public Sub MoveCollectionFillsAStartOnTheLastSlotAndStopsWhenTheSlotsRunOut()
+        ' One destination slot, the start on it: the first qualifying source entry fills it, the others are left.
+        Dim v322Abbrs = V322ConvertTests.NewV322Data().Address.AbbrCollection
+        For Each abbr As DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.CAbbr In v322Abbrs
+            abbr.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+        Next
+        Dim abbrs As New V71.Address.CAbbrCollection
+        abbrs.Add(New V71.Address.CAbbr With {.EditFlag = V71.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V322toV71.Address.CAbbr.MoveCollection(v322Abbrs, abbrs, 0))
+        Assert.Equal("Sales", abbrs(0).Name)
+
+        Dim v40Users = V40ConvertTests.NewV40Data().Authentication.UserCollection
+        For Each user As DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CUserInfo In v40Users
+            user.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+        Next
+        Dim users As New V71.UserAuth.CUserInfoCollection
+        users.Add(New V71.UserAuth.CUserInfo With {.EditFlag = V71.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V40toV71.UserAuth.CUser.MoveCollection(v40Users, users, 0, New CAppOption))
+        Assert.Equal("alice", users(0).AuthUserSetting.UserName)
+    End Sub
+
 End Class
