@@ -56,7 +56,7 @@ Namespace SdkLibV64.ExecutableTask
                 ' keep their local values in the result.
                 m_targetDevice = ComSequence.CLocalFileConctol.LoadLocalFile(m_DataFolder, m_DeviceManagementInfo, m_CryptoKey)
 
-                m_targetDevice.SysObjectId = m_DeviceManagementInfo.SysObjectId
+                If m_targetDevice IsNot Nothing Then m_targetDevice.SysObjectId = m_DeviceManagementInfo.SysObjectId
                 If m_DeviceManagementInfo.IsLocalFileManagement Then
                     If m_targetDevice Is Nothing Then
                         m_ExecuteResult = False
@@ -120,6 +120,8 @@ Namespace SdkLibV64.ExecutableTask
 
 
             Catch ex As Exception
+                m_ExecuteResult = False
+                m_ErrorCode = IExecutableTask.EErrorCode.ERR_LOAD_OTHER
             Finally
                 ' TaskEnd is raised on every exit from Execute, including exceptions. Listeners
                 ' should read ExecuteResult and ErrorCode instead of assuming success.
@@ -157,6 +159,7 @@ Namespace SdkLibV64.ExecutableTask
                         ' reached.
                         progressSuspend()
                         If (DialogResult.Cancel = frm.ShowDialog(m_Parent)) Then
+                            frm.Dispose()
                             progressResume()
                             LastError = ComSequence.CSdkSequence.ESDKLIBERROR.USER_CANCEL
                             Return False
@@ -165,6 +168,7 @@ Namespace SdkLibV64.ExecutableTask
                         ' The dialog's edited settings replace the current info object, so the
                         ' DeviceManagementInfo property then returns the edited settings.
                         m_DeviceManagementInfo = frm.DeviceManagementInfoData
+                        frm.Dispose()
                         If (Not Me.Connect(m_DeviceManagementInfo)) Then
                             LastError = ComSequence.CSdkSequence.ESDKLIBERROR.CONNECT
                             Return False
@@ -193,6 +197,7 @@ Namespace SdkLibV64.ExecutableTask
                     If (DialogResult.Yes = fw.ShowDialog(m_Parent)) Then
                         m_DeviceManagementInfo.OpenApiInfo.ConfirmedSsl = True
                     Else
+                        fw.Dispose()
                         progressResume()
                         LastError = ComSequence.CSdkSequence.ESDKLIBERROR.USER_CANCEL
                         Return False
@@ -214,10 +219,12 @@ Namespace SdkLibV64.ExecutableTask
                     ' With SSL off, the user must confirm with OK to continue. Any other result
                     ' cancels the load.
                     If (Not Windows.Forms.DialogResult.OK = frmSslNone.ShowDialog(m_Parent)) Then
+                        frmSslNone.Dispose()
                         progressResume()
                         LastError = ComSequence.CSdkSequence.ESDKLIBERROR.USER_CANCEL
                         Return False
                     End If
+                    frmSslNone.Dispose()
                     progressResume()
                 End If
 
@@ -237,11 +244,13 @@ Namespace SdkLibV64.ExecutableTask
                         frm.DeviceManagementInfo = m_DeviceManagementInfo
                         progressSuspend()
                         If (DialogResult.Cancel = frm.ShowDialog(m_Parent)) Then
+                            frm.Dispose()
                             progressResume()
                             LastError = ComSequence.CSdkSequence.ESDKLIBERROR.USER_CANCEL
                             Return False
                         End If
                         m_DeviceManagementInfo = frm.DeviceManagementInfo
+                        frm.Dispose()
                         progressResume()
                     Else
                         Exit For
