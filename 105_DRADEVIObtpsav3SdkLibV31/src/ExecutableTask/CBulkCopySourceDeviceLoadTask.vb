@@ -61,7 +61,7 @@ Namespace ExecutableTask
                 ' ローカルからデータ取得
                 m_targetDevice = CLocalFileConctol.LoadLocalFile(Me.m_DataFolder, Me.m_DeviceManagementInfo, Me.m_CryptoKey)
                 ' ローカルファイルには機種までしか入っていないので機種情報だけは挿入しておく
-                m_targetDevice.SysObjectId = Me.m_DeviceManagementInfo.SysObjectId
+                If m_targetDevice IsNot Nothing Then m_targetDevice.SysObjectId = Me.m_DeviceManagementInfo.SysObjectId
                 ' In local-only mode the result comes only from the file. ExecuteResult is False
                 ' when the file gave no device.
                 If m_DeviceManagementInfo.IsLocalFileManagement Then

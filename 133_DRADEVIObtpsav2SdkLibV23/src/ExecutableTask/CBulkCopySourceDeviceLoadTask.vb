@@ -52,7 +52,7 @@ Namespace ExecutableTask
                 ' 追加要件対応：
                 '     C1CS02 複写元のヘッダ情報の復元
                 '     SDK未導入状態でも参照ボタン押下後、“デバイス名/機種名/シリアル番号/デバイス種別”は複写できる
-                m_targetDevice.SysObjectId = m_DeviceManagementInfo.SysObjectId
+                If m_targetDevice IsNot Nothing Then m_targetDevice.SysObjectId = m_DeviceManagementInfo.SysObjectId
                 ' 2012/03/06 RC追加項目 <<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<
                 If (m_DeviceManagementInfo.IsLocalFileManagement) Then
                     If m_targetDevice Is Nothing Then

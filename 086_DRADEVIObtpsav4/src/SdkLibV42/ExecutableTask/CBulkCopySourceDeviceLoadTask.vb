@@ -68,7 +68,7 @@ Namespace SdkLibV42.ExecutableTask
 
                 '装置情報設定ローカルファイル読込
                 m_targetDevice = CLocalFileConctol.LoadLocalFile(m_DataFolder, m_DeviceManagementInfo, m_CryptoKey)
-                m_targetDevice.SysObjectId = m_DeviceManagementInfo.SysObjectId
+                If m_targetDevice IsNot Nothing Then m_targetDevice.SysObjectId = m_DeviceManagementInfo.SysObjectId
 
                 'ローカル管理タイプはディスクから行った時の動作判定は行わない
                 If m_DeviceManagementInfo.IsLocalFileManagement Then

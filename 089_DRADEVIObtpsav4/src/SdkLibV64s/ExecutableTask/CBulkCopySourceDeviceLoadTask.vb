@@ -75,7 +75,7 @@ Namespace SdkLibV64s.ExecutableTask
 				' The cached copy is read even when the device will be queried. Functions not
 				' loaded from the device keep their cached values in the result.
 				m_targetDevice = CLocalFileConctol.LoadLocalFile(m_DataFolder, m_DeviceManagementInfo, m_CryptoKey)
-				m_targetDevice.SysObjectId = m_DeviceManagementInfo.SysObjectId
+				If m_targetDevice IsNot Nothing Then m_targetDevice.SysObjectId = m_DeviceManagementInfo.SysObjectId
 				''結果項目にマージ
 				If (m_DeviceManagementInfo.IsLocalFileManagement) Then
 					If (m_targetDevice Is Nothing) Then

@@ -94,7 +94,7 @@ Namespace SdkLibV521.ExecutableTask
                 m_targetDevice = CLocalFileConctol.LoadLocalFile(Me.m_DataFolder, Me.m_DeviceManagementInfo, Me.m_CryptoKey)
                 ' The system object ID always comes from the management info, not from the saved
                 ' file.
-                m_targetDevice.SysObjectId = Me.m_DeviceManagementInfo.SysObjectId
+                If m_targetDevice IsNot Nothing Then m_targetDevice.SysObjectId = Me.m_DeviceManagementInfo.SysObjectId
 
                 If (m_DeviceManagementInfo.IsLocalFileManagement) Then
                     ' For a local file source the result depends only on whether the saved file

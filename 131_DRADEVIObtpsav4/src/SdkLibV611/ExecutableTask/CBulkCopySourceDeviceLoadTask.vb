@@ -49,7 +49,7 @@ Namespace SdkLibV611.ExecutableTask
                 m_targetDevice = DRADEVIO.bt.psa.v4.SdkLibV611.ComSequence.CLocalFileConctol.LoadLocalFile(m_DataFolder, Me.m_DeviceManagementInfo, m_CryptoKey)
                 ' The managed entry's SysObjectId is copied onto the loaded data, so the saved and
                 ' converted results carry the entry's value, not the file's.
-                m_targetDevice.SysObjectId = Me.m_DeviceManagementInfo.SysObjectId
+                If m_targetDevice IsNot Nothing Then m_targetDevice.SysObjectId = Me.m_DeviceManagementInfo.SysObjectId
 
                 ' In local-file management the device is never contacted. The result is whatever
                 ' the local file held, and ExecuteResult reflects whether a file was found.

@@ -63,7 +63,7 @@ Namespace SdkLibV50.ExecutableTask
                 '引数のキーよりローカルフォルダからキーが等しい装置情報を読み込む
                 m_targetDevice = CLocalFileConctol.LoadLocalFile(MyBase.m_DataFolder, MyBase.m_DeviceManagementInfo, m_CryptoKey)
                 '元データのキーを引き継ぐ
-                m_targetDevice.SysObjectId = m_DeviceManagementInfo.SysObjectId
+                If m_targetDevice IsNot Nothing Then m_targetDevice.SysObjectId = m_DeviceManagementInfo.SysObjectId
                 '装置情報管理ファイルの「ローカルファイルからのみ管理」が「Yes」なら
                 If m_DeviceManagementInfo.IsLocalFileManagement Then
                     ' In local-only mode, success only means a local file was found. The device is

@@ -77,7 +77,7 @@ Namespace SdkLibV53.ExecutableTask
                 RaiseEvent NextProgress(10.0)
 
                 m_targetDevice = CLocalFileConctol.LoadLocalFile(m_DataFolder, m_DeviceManagementInfo, m_CryptoKey)
-                m_targetDevice.SysObjectId = m_DeviceManagementInfo.SysObjectId
+                If m_targetDevice IsNot Nothing Then m_targetDevice.SysObjectId = m_DeviceManagementInfo.SysObjectId
 
                 ' In local-file management the device is never contacted, and the result is only
                 ' what the file held. Otherwise the local file, or an empty device, is the base

@@ -56,7 +56,7 @@ Namespace SdkLibV65.ExecutableTask
                 ' keep their local values in the result.
                 m_targetDevice = ComSequence.CLocalFileConctol.LoadLocalFile(m_DataFolder, m_DeviceManagementInfo, m_CryptoKey)
 
-                m_targetDevice.SysObjectId = m_DeviceManagementInfo.SysObjectId
+                If m_targetDevice IsNot Nothing Then m_targetDevice.SysObjectId = m_DeviceManagementInfo.SysObjectId
                 If m_DeviceManagementInfo.IsLocalFileManagement Then
                     If m_targetDevice Is Nothing Then
                         m_ExecuteResult = False
