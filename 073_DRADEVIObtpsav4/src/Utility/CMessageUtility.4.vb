@@ -206,9 +206,10 @@ Namespace Utility
             '//////////////////////////////////
 
             node = updateMessage.SelectSingleNode("//SingleSignOnService")
+            If node Is Nothing Then
+                Return False
+            End If
             Dim x As New XmlSerializer(GetType(DataObjectV64.Device.AdminSetting.Network.CSingleSignOnService))
-            ' The reply must contain a SingleSignOnService element; unlike the other sections, no
-            ' presence check guards this call.
             obj = x.Deserialize(New StringReader(node.OuterXml))
             If obj IsNot Nothing Then
                 ' The whole SingleSignOnService object is replaced, not merged with the previous
