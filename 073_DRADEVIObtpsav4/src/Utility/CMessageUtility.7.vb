@@ -123,35 +123,33 @@ Namespace Utility
                     xmlnode = item
 
                     OneLTL = New Device.AdminSetting.Permanent.Parameter.CLearningTimer
-                    ' This uses the same document-wide indexing as the weekly settings, but a
-                    ' missing value falls back to a default instead of failing. For example, with
-                    ' three timers and no Week in the first, timer 0 takes timer 1's Week, timer 1
-                    ' takes timer 2's, and timer 2 gets "Sun".
-                    Child = doc.SelectNodes("//LearningTimer/Week/text()", nsmgr).Item(j)
+                    ' Each value is read from the current timer, and a missing value falls back
+                    ' to a default instead of failing.
+                    Child = item.SelectSingleNode("Week/text()", nsmgr)
                     If Child Is Nothing Then
                         OneLTL.Week = "Sun"
                     Else
                         OneLTL.Week = Child.Value
                     End If
-                    Child = doc.SelectNodes("//LearningTimer/OnTime/Hour/text()", nsmgr).Item(j)
+                    Child = item.SelectSingleNode("OnTime/Hour/text()", nsmgr)
                     If Child Is Nothing Then
                         OneLTL.OnTime.Hour = "0"
                     Else
                         OneLTL.OnTime.Hour = Child.Value
                     End If
-                    Child = doc.SelectNodes("//LearningTimer/OnTime/Minute/text()", nsmgr).Item(j)
+                    Child = item.SelectSingleNode("OnTime/Minute/text()", nsmgr)
                     If Child Is Nothing Then
                         OneLTL.OnTime.Minute = "0"
                     Else
                         OneLTL.OnTime.Minute = Child.Value
                     End If
-                    Child = doc.SelectNodes("//LearningTimer/OffTime/Hour/text()", nsmgr).Item(j)
+                    Child = item.SelectSingleNode("OffTime/Hour/text()", nsmgr)
                     If Child Is Nothing Then
                         OneLTL.OffTime.Hour = "0"
                     Else
                         OneLTL.OffTime.Hour = Child.Value
                     End If
-                    Child = doc.SelectNodes("//LearningTimer/OffTime/Minute/text()", nsmgr).Item(j)
+                    Child = item.SelectSingleNode("OffTime/Minute/text()", nsmgr)
                     If Child Is Nothing Then
                         OneLTL.OffTime.Minute = "0"
                     Else
@@ -277,19 +275,16 @@ Namespace Utility
                 For Each item In itemNodes
                     FeedTray = New Device.AdminInfo.PartStatus.CFeedTrayStatus
 
-                    ' Each query runs over the whole document, so Item(i) is the i-th text node
-                    ' anywhere, not the one inside item. An empty element has no text node, so a
-                    ' gap in one tray shifts the values of every later tray. When there are fewer
-                    ' text nodes than trays, Item(i) is Nothing and that Nothing is what isNullStr
-                    ' receives.
-                    FeedTray.Name = isNullStr(item.SelectNodes("//FeedTrayStatus/Name/text()", nsmgr).Item(i))
-                    FeedTray.PaperStatus = isNullStr(item.SelectNodes("//FeedTrayStatus/PaperStatus/text()", nsmgr).Item(i))
-                    FeedTray.PaperType = isNullStr(item.SelectNodes("//FeedTrayStatus/PaperType/text()", nsmgr).Item(i))
-                    FeedTray.Remain = isNullStr(item.SelectNodes("//FeedTrayStatus/Remain/text()", nsmgr).Item(i))
-                    FeedTray.TemporaryRescue = isNullStr(item.SelectNodes("//FeedTrayStatus/TemporaryRescue/text()", nsmgr).Item(i))
-                    FeedTray.Type = isNullStr(item.SelectNodes("//FeedTrayStatus/Type/text()", nsmgr).Item(i))
-                    FeedTray.PaperSize.SizeCode = isNullStr(item.SelectNodes("//FeedTrayStatus/PaperSize/SizeCode/text()", nsmgr).Item(i))
-                    FeedTray.PaperSize.FeedDirection = isNullStr(item.SelectNodes("//FeedTrayStatus/PaperSize/FeedDirection/text()", nsmgr).Item(i))
+                    ' Each query runs within item. An empty or absent element has no text node,
+                    ' and that Nothing is what isNullStr receives.
+                    FeedTray.Name = isNullStr(item.SelectSingleNode("Name/text()", nsmgr))
+                    FeedTray.PaperStatus = isNullStr(item.SelectSingleNode("PaperStatus/text()", nsmgr))
+                    FeedTray.PaperType = isNullStr(item.SelectSingleNode("PaperType/text()", nsmgr))
+                    FeedTray.Remain = isNullStr(item.SelectSingleNode("Remain/text()", nsmgr))
+                    FeedTray.TemporaryRescue = isNullStr(item.SelectSingleNode("TemporaryRescue/text()", nsmgr))
+                    FeedTray.Type = isNullStr(item.SelectSingleNode("Type/text()", nsmgr))
+                    FeedTray.PaperSize.SizeCode = isNullStr(item.SelectSingleNode("PaperSize/SizeCode/text()", nsmgr))
+                    FeedTray.PaperSize.FeedDirection = isNullStr(item.SelectSingleNode("PaperSize/FeedDirection/text()", nsmgr))
 
                     FeedTrayStatusList.Add(FeedTray.Copy)
 
