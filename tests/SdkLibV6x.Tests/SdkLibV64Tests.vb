@@ -98,4 +98,26 @@ Public Class SdkLibV64Tests
         Assert.Equal({"1", "2"}, list.Cast(Of Device.UserAuth.CTrackInfo)().Select(Function(t) t.TrackSetting.TrackID).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub DnsServersAndFeedTraysKeepTheirOwnValues()
+        ' The SdkLib's reply readers (Utility.CMessageUtility, a name that every SdkLib holds).
+        Dim utility As Type = GetType(CLoadController).Assembly.GetType("DRADEVIO.bt.psa.v4.Utility.CMessageUtility")
+        ' The first DNS server's address and the first tray's paper type are empty.
+        Dim dns() As Object = {"<AppResGetDeviceInfoDetail><TcpipGeneral><Dns><ServerList>" &
+            "<Server><Index>1</Index><IpAddress></IpAddress></Server><Server><Index>2</Index><IpAddress>192.0.2.2</IpAddress></Server></ServerList></Dns>" &
+            "<Ipsec><IpsecPolicy><Cookie/><DefaultAction/><IpsecSettingPassedIcmp/><IpsecSettingPassedIcmpV6/>" &
+            "<VerificationStrength><ExpirationDate/><KeyDirections/><Chain/><LapseConfirmation/></VerificationStrength></IpsecPolicy></Ipsec>" &
+            "</TcpipGeneral></AppResGetDeviceInfoDetail>", "urn:m", New Device.AdminSetting.CDeviceNetworkSetting}
+        Assert.True(CBool(utility.GetMethod("SetDeviceNetworkSetting_TcpipGeneral").Invoke(Nothing, dns)))
+        Dim servers As Device.AdminSetting.Network.Parameter.CDNSServerList = CType(dns(2), Device.AdminSetting.CDeviceNetworkSetting).TcpipGeneral.Dns.DNSServerList
+        Assert.Equal({"", "192.0.2.2"}, {servers(0).IpAddress, servers(1).IpAddress})
+
+        Dim trays() As Object = {"<AppResGetDevicePartsStatus><FeedTrayStatusList>" &
+            "<FeedTrayStatus><Name>Tray1</Name><PaperType></PaperType></FeedTrayStatus><FeedTrayStatus><Name>Tray2</Name><PaperType>Plain</PaperType></FeedTrayStatus>" &
+            "</FeedTrayStatusList></AppResGetDevicePartsStatus>", "urn:m", Nothing}
+        Assert.True(CBool(utility.GetMethod("SetDevicePartsStatus_FeedTray").Invoke(Nothing, trays)))
+        Dim list As Device.AdminInfo.PartStatus.CFeedTrayStatusList = CType(trays(2), Device.AdminInfo.PartStatus.CFeedTrayStatusList)
+        Assert.Equal({"", "Plain"}, {list(0).PaperType, list(1).PaperType})
+    End Sub
+
 End Class
