@@ -188,7 +188,7 @@ Partial Public Class CMessageUtility
                     End If
                 Case "Ftp"
                     target.SendConfiguration.AddressInfo.FtpServerMode _
-                        = abbr.SendConfiguration.AddressInfo.FtpServerMode
+                        = abbr.SendConfiguration.AddressInfo.FtpServerMode.Copy()
                     '[PSA-1532] PortNoが0になっているときは1に変更する
                     If target.SendConfiguration.AddressInfo.FtpServerMode.PortNo = "0" Then
                         ' Only the exact string "0" becomes "1". Values such as "00" or " 0" pass
@@ -209,7 +209,7 @@ Partial Public Class CMessageUtility
                     End If
                 Case "IPAddressFax"
                     target.SendConfiguration.AddressInfo.IPAddressFaxMode _
-                        = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode
+                        = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode.Copy()
                     '[PSA-1532] PortNoが0になっているときは1に変更する
                     If target.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "0" Then
                         ' Same port rule as the Ftp case: only the exact string "0" becomes "1".

@@ -477,7 +477,7 @@ Namespace Utility
                             newAbbr.FaxConfiguration.FaxCommonMode.CommLine.CommLine = Nothing
                         End If
                     Case "Ftp"
-                        newAbbr.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode
+                        newAbbr.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode.Copy()
 
                         'PortNoは0だとエラーになるので1に変更する
                         If newAbbr.SendConfiguration.AddressInfo.FtpServerMode.PortNo = "0" Then
@@ -497,7 +497,7 @@ Namespace Utility
                             newAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         End If
                     Case "IPAddressFax"
-                        newAbbr.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode
+                        newAbbr.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode.Copy()
 
                         'PortNoは0だとエラーになるので1に変更する
                         If newAbbr.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "0" Then

@@ -86,7 +86,7 @@ Partial Public Class CMessageUtility
                         AbbrCopy.FaxConfiguration.FaxCommonMode.CommLine.CommLine = Nothing
                     End If
                 Case "Ftp"
-                    AbbrCopy.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode
+                    AbbrCopy.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode.Copy()
                     ' A port of "0" is sent as "1". Any other value, including an empty one,
                     ' passes unchanged.
                     If AbbrCopy.SendConfiguration.AddressInfo.FtpServerMode.PortNo = "0" Then
@@ -103,7 +103,7 @@ Partial Public Class CMessageUtility
                         AbbrCopy.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy
                     End If
                 Case "IPAddressFax"
-                    AbbrCopy.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode
+                    AbbrCopy.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode.Copy()
                     ' Same rule as the Ftp branch: "0" becomes "1", anything else is kept.
                     If AbbrCopy.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "0" Then
                         AbbrCopy.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "1"

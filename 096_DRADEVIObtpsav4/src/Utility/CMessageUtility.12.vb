@@ -86,7 +86,7 @@ Namespace Utility
                         End If
 
                     Case "Ftp"
-                        sendabbr.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode
+                        sendabbr.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode.Copy()
                         ' コピー元のPortNoがゼロだった場合、書き込み用に1に変更する
                         If sendabbr.SendConfiguration.AddressInfo.FtpServerMode.PortNo = "0" Then
                             sendabbr.SendConfiguration.AddressInfo.FtpServerMode.PortNo = "1"
@@ -105,7 +105,7 @@ Namespace Utility
                         End If
 
                     Case "IPAddressFax"
-                        sendabbr.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode
+                        sendabbr.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode.Copy()
                         ' コピー元のPortNoがゼロだった場合、書き込み用に1に変更する
                         If sendabbr.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "0" Then
                             sendabbr.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "1"

@@ -547,7 +547,7 @@ Partial Public Class CMessageUtility
                     End If
 
                 Case "Ftp"
-                    outAbbr.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode
+                    outAbbr.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode.Copy()
                     'FTPのPortNoが "0"の時は1にする
                     If outAbbr.SendConfiguration.AddressInfo.FtpServerMode.PortNo = "0" Then
                         outAbbr.SendConfiguration.AddressInfo.FtpServerMode.PortNo = "1"
@@ -571,7 +571,7 @@ Partial Public Class CMessageUtility
 
                 Case "IPAddressFax"
                     '4.1.12.1	モード共通の設定	アドレスブック案
-                    outAbbr.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode
+                    outAbbr.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode.Copy()
                     'PortNoが "0"の時は1にする
                     If outAbbr.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "0" Then
                         outAbbr.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "1"

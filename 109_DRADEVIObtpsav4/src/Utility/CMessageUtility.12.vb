@@ -107,10 +107,9 @@ Namespace Utility
                             abbrCopy.FaxConfiguration.FaxCommonMode.CommLine.CommLine = Nothing
                         End If
                     Case "Ftp"
-                        abbrCopy.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode
+                        abbrCopy.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode.Copy()
                         ' Only the exact string "0" is replaced with "1". Values such as "00" or
-                        ' "" pass through unchanged. FtpServerMode is shared with abbr, so abbr
-                        ' sees the new port too.
+                        ' "" pass through unchanged.
                         If abbrCopy.SendConfiguration.AddressInfo.FtpServerMode.PortNo = "0" Then
                             abbrCopy.SendConfiguration.AddressInfo.FtpServerMode.PortNo = "1"
                         End If
@@ -128,9 +127,8 @@ Namespace Utility
                             abbrCopy.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy
                         End If
                     Case "IPAddressFax"
-                        abbrCopy.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode
-                        ' Same rule as the Ftp port: only "0" becomes "1", and the change is also
-                        ' seen through abbr.
+                        abbrCopy.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode.Copy()
+                        ' Same rule as the Ftp port: only "0" becomes "1".
                         If abbrCopy.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "0" Then
                             abbrCopy.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "1"
                         End If

@@ -83,7 +83,7 @@ Namespace Utility
                         End If
 
                     Case "Ftp"
-                        copyObj.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode
+                        copyObj.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode.Copy()
                         ' This is a string comparison, so only the exact text "0" becomes "1". For
                         ' example, "00" or "" pass through unchanged.
                         If copyObj.SendConfiguration.AddressInfo.FtpServerMode.PortNo = "0" Then
@@ -103,7 +103,7 @@ Namespace Utility
                         End If
 
                     Case "IPAddressFax"
-                        copyObj.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode
+                        copyObj.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode.Copy()
                         ' Same rule as the FTP port: the exact text "0" is sent as "1".
                         If copyObj.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "0" Then
                             copyObj.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "1"

@@ -198,7 +198,7 @@ Partial Public Class CMessageUtility
                         workObject.FaxConfiguration.FaxCommonMode.CommLine.CommLine = Nothing
                     End If
                 Case "Ftp"
-                    workObject.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode
+                    workObject.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode.Copy()
                     ' The port is compared as text, so only exactly "0" is replaced by "1".
                     If workObject.SendConfiguration.AddressInfo.FtpServerMode.PortNo = "0" Then
                         'ポート番号が"0"だと送信できないため仮データを設定
@@ -215,7 +215,7 @@ Partial Public Class CMessageUtility
                         workObject.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                     End If
                 Case "IPAddressFax"
-                    workObject.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode
+                    workObject.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode.Copy()
                     If workObject.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "0" Then
                         'ポート番号が"0"だと送信できないため仮データを設定
                         workObject.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "1"

@@ -84,7 +84,7 @@ Namespace Utility
                         End If
                     Case "Ftp"
 
-                        dummyAbbr.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode
+                        dummyAbbr.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode.Copy()
                         ' A port of "0" is sent as "1", for example PortNo "0" goes out as "1".
                         ' Any other value passes through unchanged.
                         If dummyAbbr.SendConfiguration.AddressInfo.FtpServerMode.PortNo = "0" Then
@@ -108,7 +108,7 @@ Namespace Utility
 
                     Case "IPAddressFax"
 
-                        dummyAbbr.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode
+                        dummyAbbr.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode.Copy()
                         If dummyAbbr.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "0" Then
                             dummyAbbr.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "1"
                         End If

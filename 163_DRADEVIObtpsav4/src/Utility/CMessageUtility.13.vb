@@ -75,7 +75,7 @@ Namespace Utility
                             cloneAbbr.FaxConfiguration.FaxCommonMode.CommLine.CommLine = Nothing
                         End If
                     Case "Ftp"
-                        cloneAbbr.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode
+                        cloneAbbr.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode.Copy()
                         ' A port of "0" is sent as "1".
                         If cloneAbbr.SendConfiguration.AddressInfo.FtpServerMode.PortNo = "0" Then
                             cloneAbbr.SendConfiguration.AddressInfo.FtpServerMode.PortNo = "1"
@@ -94,7 +94,7 @@ Namespace Utility
                             cloneAbbr.FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy
                         End If
                     Case "IPAddressFax"
-                        cloneAbbr.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode
+                        cloneAbbr.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode.Copy()
                         ' A port of "0" is sent as "1", as for Ftp.
                         If cloneAbbr.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "0" Then
                             cloneAbbr.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "1"

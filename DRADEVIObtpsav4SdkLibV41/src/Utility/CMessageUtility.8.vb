@@ -499,8 +499,8 @@ Namespace Utility
 
 				Select Case key.SendConfiguration.AddressInfo.SendMode
 					Case "Email"
-						' The mode objects are assigned by reference from abbr, so the port
-						' edits below also change the objects abbr holds.
+						' The mode objects are assigned by reference from abbr, except the Ftp and
+						' IPAddressFax modes, which are copied because their port is edited below.
 						key.SendConfiguration.AddressInfo.EmailMode = abbr.SendConfiguration.AddressInfo.EmailMode
 					Case "Smb"
 						key.SendConfiguration.AddressInfo.SmbMode = abbr.SendConfiguration.AddressInfo.SmbMode
@@ -528,7 +528,7 @@ Namespace Utility
 							key.FaxConfiguration.FaxCommonMode.CommLine.CommLine = Nothing
 						End If
 					Case "Ftp"
-						key.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode
+						key.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode.Copy()
 						' A port of "0" is sent as "1"; any other value passes unchanged.
 						If key.SendConfiguration.AddressInfo.FtpServerMode.PortNo = "0" Then
 							key.SendConfiguration.AddressInfo.FtpServerMode.PortNo = "1"
@@ -546,7 +546,7 @@ Namespace Utility
 						End If
 						'BTFAX1-618
 					Case "IPAddressFax"
-						key.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode
+						key.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode.Copy()
 						If key.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "0" Then
 							key.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "1"
 						End If

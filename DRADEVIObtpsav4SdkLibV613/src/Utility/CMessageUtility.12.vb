@@ -215,7 +215,7 @@ Partial Public Class CMessageUtility
                             .FaxConfiguration.FaxCommonMode.CommLine.CommLine = Nothing
                         End If
                     Case "Ftp"
-                        .SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode
+                        .SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode.Copy()
                         ' A port of "0" is sent as "1". This is a string comparison, so "00" or "
                         ' 0" is left as it is.
                         If .SendConfiguration.AddressInfo.FtpServerMode.PortNo = "0" Then
@@ -232,7 +232,7 @@ Partial Public Class CMessageUtility
                             .FaxConfiguration.FaxCommonMode = abbr.FaxConfiguration.FaxCommonMode.Copy()
                         End If
                     Case "IPAddressFax"
-                        .SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode
+                        .SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode.Copy()
                         ' Same "0" to "1" port rule as for Ftp, and IPAddressFaxMode must be
                         ' non-null here.
                         If .SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "0" Then

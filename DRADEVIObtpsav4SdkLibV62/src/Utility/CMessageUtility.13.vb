@@ -178,7 +178,7 @@ Namespace Utility
                         End If
                     Case "Ftp"
                         '送信　FTPのポート番号が0の場合、1にする
-                        target.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode
+                        target.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode.Copy()
                         ' Port "0" becomes "1" by exact string comparison. Values such as "00" or
                         ' " 0" pass through unchanged.
                         If target.SendConfiguration.AddressInfo.FtpServerMode.PortNo = "0" Then
@@ -201,7 +201,7 @@ Namespace Utility
                         End If
                     Case "IPAddressFax"
                         '送信　Faxのポート番号が0の場合、1にする
-                        target.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode
+                        target.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode.Copy()
                         If target.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "0" Then
                             target.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "1"
                         End If

@@ -219,7 +219,7 @@ Namespace Utility
                             target.FaxConfiguration.FaxCommonMode.CommLine.CommLine = Nothing
                         End If
                     Case "Ftp"
-                        target.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode
+                        target.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode.Copy()
                         ' A port of "0" is sent as "1". Any other value, including an empty
                         ' string, is passed through.
                         If target.SendConfiguration.AddressInfo.FtpServerMode.PortNo = "0" Then
@@ -238,7 +238,7 @@ Namespace Utility
                             End If
                         End If
                     Case "IPAddressFax"
-                        target.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode
+                        target.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode.Copy()
                         ' The same "0" to "1" port rule applies here as for Ftp.
                         If target.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "0" Then
                             target.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "1"

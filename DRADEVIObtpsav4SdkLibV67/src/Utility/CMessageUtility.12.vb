@@ -235,7 +235,7 @@ Namespace Utility
                         End If
 
                     Case "Ftp"             'Ftp
-                        target.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode
+                        target.SendConfiguration.AddressInfo.FtpServerMode = abbr.SendConfiguration.AddressInfo.FtpServerMode.Copy()
                         ' Only the exact string "0" is replaced. For example, "0" becomes "1",
                         ' while "00" or " 0" pass through unchanged.
                         If target.SendConfiguration.AddressInfo.FtpServerMode.PortNo = "0" Then
@@ -257,7 +257,7 @@ Namespace Utility
                         End If
 
                     Case "IPAddressFax"             '　IPAddressFax
-                        target.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode
+                        target.SendConfiguration.AddressInfo.IPAddressFaxMode = abbr.SendConfiguration.AddressInfo.IPAddressFaxMode.Copy()
                         ' Same port rule as Ftp: an exact "0" is sent as "1".
                         If target.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "0" Then
                             target.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo = "1"
