@@ -228,17 +228,17 @@ Namespace Utility
                 For Each node As XmlNode In xmlNodeList
                     FeedTrayStatus = New Device.AdminInfo.PartStatus.CFeedTrayStatus
 
-                    ' Item(i) gives Nothing when there are fewer matching values than trays. That
-                    ' Nothing is passed to isNullStr instead of having Value read from it.
-                    FeedTrayStatus.Name = isNullStr(node.SelectNodes("//FeedTrayStatus/Name/text()", nsMgr).Item(i))
-                    FeedTrayStatus.PaperStatus = isNullStr(node.SelectNodes("//FeedTrayStatus/PaperStatus/text()", nsMgr).Item(i))
-                    FeedTrayStatus.PaperType = isNullStr(node.SelectNodes("//FeedTrayStatus/PaperType/text()", nsMgr).Item(i))
-                    FeedTrayStatus.Remain = isNullStr(node.SelectNodes("//FeedTrayStatus/Remain/text()", nsMgr).Item(i))
-                    FeedTrayStatus.TemporaryRescue = isNullStr(node.SelectNodes("//FeedTrayStatus/TemporaryRescue/text()", nsMgr).Item(i))
-                    FeedTrayStatus.Type = isNullStr(node.SelectNodes("//FeedTrayStatus/Type/text()", nsMgr).Item(i))
+                    ' Each query runs within node, so every value is this tray's own. A missing or empty
+                    ' child has no text node, and that Nothing is what isNullStr receives.
+                    FeedTrayStatus.Name = isNullStr(node.SelectSingleNode("Name/text()", nsMgr))
+                    FeedTrayStatus.PaperStatus = isNullStr(node.SelectSingleNode("PaperStatus/text()", nsMgr))
+                    FeedTrayStatus.PaperType = isNullStr(node.SelectSingleNode("PaperType/text()", nsMgr))
+                    FeedTrayStatus.Remain = isNullStr(node.SelectSingleNode("Remain/text()", nsMgr))
+                    FeedTrayStatus.TemporaryRescue = isNullStr(node.SelectSingleNode("TemporaryRescue/text()", nsMgr))
+                    FeedTrayStatus.Type = isNullStr(node.SelectSingleNode("Type/text()", nsMgr))
 
-                    FeedTrayStatus.PaperSize.SizeCode = isNullStr(node.SelectNodes("//FeedTrayStatus/PaperSize/SizeCode/text()", nsMgr).Item(i))
-                    FeedTrayStatus.PaperSize.FeedDirection = isNullStr(node.SelectNodes("//FeedTrayStatus/PaperSize/FeedDirection/text()", nsMgr).Item(i))
+                    FeedTrayStatus.PaperSize.SizeCode = isNullStr(node.SelectSingleNode("PaperSize/SizeCode/text()", nsMgr))
+                    FeedTrayStatus.PaperSize.FeedDirection = isNullStr(node.SelectSingleNode("PaperSize/FeedDirection/text()", nsMgr))
 
                     FeedTrayStatusList.Add(FeedTrayStatus.Copy())
                     i = i + 1

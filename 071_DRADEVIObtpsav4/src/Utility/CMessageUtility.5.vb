@@ -393,18 +393,17 @@ Namespace Utility
                 For Each nFeedTray As Xml.XmlNode In FeedTrayList
                     tmpFeedTray = New DRADEVIO.bt.psa.v4.DataObjectV422.Device.AdminInfo.PartStatus.CFeedTrayStatus
 
-                    ' XmlNodeList.Item returns Nothing for an index past the end, so a missing
-                    ' child does not throw here. Instead Nothing is passed to isNullStr. Indexing
-                    ' is whole-document, as in the timer loops.
-                    tmpFeedTray.Name = isNullStr(nFeedTray.SelectNodes("//FeedTrayStatus/Name/text()", nsmgr).Item(i))
-                    tmpFeedTray.PaperStatus = isNullStr(nFeedTray.SelectNodes("//FeedTrayStatus/PaperStatus/text()", nsmgr).Item(i))
-                    tmpFeedTray.PaperType = isNullStr(nFeedTray.SelectNodes("//FeedTrayStatus/PaperType/text()", nsmgr).Item(i))
-                    tmpFeedTray.Remain = isNullStr(nFeedTray.SelectNodes("//FeedTrayStatus/Remain/text()", nsmgr).Item(i))
-                    tmpFeedTray.TemporaryRescue = isNullStr(nFeedTray.SelectNodes("//FeedTrayStatus/TemporaryRescue/text()", nsmgr).Item(i))
-                    tmpFeedTray.Type = isNullStr(nFeedTray.SelectNodes("//FeedTrayStatus/Type/text()", nsmgr).Item(i))
+                    ' Each query runs within nFeedTray, so every value is this tray's own. A missing or empty
+                    ' child has no text node, and that Nothing is what isNullStr receives.
+                    tmpFeedTray.Name = isNullStr(nFeedTray.SelectSingleNode("Name/text()", nsmgr))
+                    tmpFeedTray.PaperStatus = isNullStr(nFeedTray.SelectSingleNode("PaperStatus/text()", nsmgr))
+                    tmpFeedTray.PaperType = isNullStr(nFeedTray.SelectSingleNode("PaperType/text()", nsmgr))
+                    tmpFeedTray.Remain = isNullStr(nFeedTray.SelectSingleNode("Remain/text()", nsmgr))
+                    tmpFeedTray.TemporaryRescue = isNullStr(nFeedTray.SelectSingleNode("TemporaryRescue/text()", nsmgr))
+                    tmpFeedTray.Type = isNullStr(nFeedTray.SelectSingleNode("Type/text()", nsmgr))
 
-                    tmpFeedTray.PaperSize.SizeCode = isNullStr(nFeedTray.SelectNodes("//FeedTrayStatus/PaperSize/SizeCode/text()", nsmgr).Item(i))
-                    tmpFeedTray.PaperSize.FeedDirection = isNullStr(nFeedTray.SelectNodes("//FeedTrayStatus/PaperSize/FeedDirection/text()", nsmgr).Item(i))
+                    tmpFeedTray.PaperSize.SizeCode = isNullStr(nFeedTray.SelectSingleNode("PaperSize/SizeCode/text()", nsmgr))
+                    tmpFeedTray.PaperSize.FeedDirection = isNullStr(nFeedTray.SelectSingleNode("PaperSize/FeedDirection/text()", nsmgr))
 
                     FeedTrayStatusList.Add(tmpFeedTray.Copy)
                     i += 1

@@ -314,16 +314,16 @@ Namespace Utility
                 FeedTrayStatusList = New CFeedTrayStatusList
                 For Each FeedTrayStatusListNode As XmlNode In FeedTrayStatusListList
                     FeedTrayStatus = New CFeedTrayStatus
-                    ' Each field passes the matched node to isNullStr instead of reading Value.
-                    ' That node is Nothing when position i is out of range.
-                    FeedTrayStatus.Name = isNullStr(FeedTrayStatusListNode.SelectNodes("//FeedTrayStatus/Name/text()", xns).Item(i))
-                    FeedTrayStatus.PaperStatus = isNullStr(FeedTrayStatusListNode.SelectNodes("//FeedTrayStatus/PaperStatus/text()", xns).Item(i))
-                    FeedTrayStatus.PaperType = isNullStr(FeedTrayStatusListNode.SelectNodes("//FeedTrayStatus/PaperType/text()", xns).Item(i))
-                    FeedTrayStatus.Remain = isNullStr(FeedTrayStatusListNode.SelectNodes("//FeedTrayStatus/Remain/text()", xns).Item(i))
-                    FeedTrayStatus.TemporaryRescue = isNullStr(FeedTrayStatusListNode.SelectNodes("//FeedTrayStatus/TemporaryRescue/text()", xns).Item(i))
-                    FeedTrayStatus.Type = isNullStr(FeedTrayStatusListNode.SelectNodes("//FeedTrayStatus/Type/text()", xns).Item(i))
-                    FeedTrayStatus.PaperSize.SizeCode = isNullStr(FeedTrayStatusListNode.SelectNodes("//FeedTrayStatus/PaperSize/SizeCode/text()", xns).Item(i))
-                    FeedTrayStatus.PaperSize.FeedDirection = isNullStr(FeedTrayStatusListNode.SelectNodes("//FeedTrayStatus/PaperSize/FeedDirection/text()", xns).Item(i))
+                    ' Each query runs within FeedTrayStatusListNode, so every value is this tray's own. A missing or empty
+                    ' child has no text node, and that Nothing is what isNullStr receives.
+                    FeedTrayStatus.Name = isNullStr(FeedTrayStatusListNode.SelectSingleNode("Name/text()", xns))
+                    FeedTrayStatus.PaperStatus = isNullStr(FeedTrayStatusListNode.SelectSingleNode("PaperStatus/text()", xns))
+                    FeedTrayStatus.PaperType = isNullStr(FeedTrayStatusListNode.SelectSingleNode("PaperType/text()", xns))
+                    FeedTrayStatus.Remain = isNullStr(FeedTrayStatusListNode.SelectSingleNode("Remain/text()", xns))
+                    FeedTrayStatus.TemporaryRescue = isNullStr(FeedTrayStatusListNode.SelectSingleNode("TemporaryRescue/text()", xns))
+                    FeedTrayStatus.Type = isNullStr(FeedTrayStatusListNode.SelectSingleNode("Type/text()", xns))
+                    FeedTrayStatus.PaperSize.SizeCode = isNullStr(FeedTrayStatusListNode.SelectSingleNode("PaperSize/SizeCode/text()", xns))
+                    FeedTrayStatus.PaperSize.FeedDirection = isNullStr(FeedTrayStatusListNode.SelectSingleNode("PaperSize/FeedDirection/text()", xns))
                     FeedTrayStatusList.Add(FeedTrayStatus.Copy)
                     i = i + 1
                 Next

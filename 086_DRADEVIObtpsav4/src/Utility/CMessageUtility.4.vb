@@ -447,24 +447,23 @@ Namespace Utility
                 FeedTrayStatusList = New DRADEVIO.bt.psa.v4.DataObjectV42.Device.AdminInfo.PartStatus.CFeedTrayStatusList
                 For Each xn In xList
                     FeedTrayStatus = New CFeedTrayStatus
-                    ' The // path is resolved against the whole document, not against xn. Item(i)
-                    ' returns the i-th match, or Nothing when the document has fewer matches than
-                    ' loop passes, and isNullStr receives that Nothing.
-                    FeedTrayStatus.Name = isNullStr(xn.SelectNodes("//FeedTrayStatus/Name/text()", xmlNameSpace).Item(i))
+                    ' Each query runs within xn, so every value is this tray's own. A missing or empty
+                    ' child has no text node, and that Nothing is what isNullStr receives.
+                    FeedTrayStatus.Name = isNullStr(xn.SelectSingleNode("Name/text()", xmlNameSpace))
 
-                    FeedTrayStatus.PaperStatus = isNullStr(xn.SelectNodes("//FeedTrayStatus/PaperStatus/text()", xmlNameSpace).Item(i))
+                    FeedTrayStatus.PaperStatus = isNullStr(xn.SelectSingleNode("PaperStatus/text()", xmlNameSpace))
 
-                    FeedTrayStatus.PaperType = isNullStr(xn.SelectNodes("//FeedTrayStatus/PaperType/text()", xmlNameSpace).Item(i))
+                    FeedTrayStatus.PaperType = isNullStr(xn.SelectSingleNode("PaperType/text()", xmlNameSpace))
 
-                    FeedTrayStatus.Remain = isNullStr(xn.SelectNodes("//FeedTrayStatus/Remain/text()", xmlNameSpace).Item(i))
+                    FeedTrayStatus.Remain = isNullStr(xn.SelectSingleNode("Remain/text()", xmlNameSpace))
 
-                    FeedTrayStatus.TemporaryRescue = isNullStr(xn.SelectNodes("//FeedTrayStatus/TemporaryRescue/text()", xmlNameSpace).Item(i))
+                    FeedTrayStatus.TemporaryRescue = isNullStr(xn.SelectSingleNode("TemporaryRescue/text()", xmlNameSpace))
 
-                    FeedTrayStatus.Type = isNullStr(xn.SelectNodes("//FeedTrayStatus/Type/text()", xmlNameSpace).Item(i))
+                    FeedTrayStatus.Type = isNullStr(xn.SelectSingleNode("Type/text()", xmlNameSpace))
 
-                    FeedTrayStatus.PaperSize.SizeCode = isNullStr(xn.SelectNodes("//FeedTrayStatus/PaperSize/SizeCode/text()", xmlNameSpace).Item(i))
+                    FeedTrayStatus.PaperSize.SizeCode = isNullStr(xn.SelectSingleNode("PaperSize/SizeCode/text()", xmlNameSpace))
 
-                    FeedTrayStatus.PaperSize.FeedDirection = isNullStr(xn.SelectNodes("//FeedTrayStatus/PaperSize/FeedDirection/text()", xmlNameSpace).Item(i))
+                    FeedTrayStatus.PaperSize.FeedDirection = isNullStr(xn.SelectSingleNode("PaperSize/FeedDirection/text()", xmlNameSpace))
 
                     FeedTrayStatusList.Add(FeedTrayStatus.Copy())
                     i = i + 1

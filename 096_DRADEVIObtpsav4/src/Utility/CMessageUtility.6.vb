@@ -536,21 +536,19 @@ Namespace Utility
                     Dim _FeedTrayStatus As New Device.AdminInfo.PartStatus.CFeedTrayStatus
 
 
-                    ' These paths start at the document root, so index is the only thing tying
-                    ' each value to this entry. A tray without one of these children gets a later
-                    ' tray's value. Past the end, Item returns Nothing, and that Nothing is passed
-                    ' to isNullStr rather than throwing here.
-                    _FeedTrayStatus.Name = isNullStr(obj.SelectNodes("//FeedTrayStatus/Name/text()", _xmlNsMgr).Item(index))
-                    _FeedTrayStatus.PaperStatus = isNullStr(obj.SelectNodes("//FeedTrayStatus/PaperStatus/text()", _xmlNsMgr).Item(index))
-                    _FeedTrayStatus.PaperType = isNullStr(obj.SelectNodes("//FeedTrayStatus/PaperType/text()", _xmlNsMgr).Item(index))
-                    _FeedTrayStatus.Remain = isNullStr(obj.SelectNodes("//FeedTrayStatus/Remain/text()", _xmlNsMgr).Item(index))
-                    _FeedTrayStatus.TemporaryRescue = isNullStr(obj.SelectNodes("//FeedTrayStatus/TemporaryRescue/text()", _xmlNsMgr).Item(index))
-                    _FeedTrayStatus.Type = isNullStr(obj.SelectNodes("//FeedTrayStatus/Type/text()", _xmlNsMgr).Item(index))
+                    ' Each query runs within obj, so every value is this tray's own. A missing or empty
+                    ' child has no text node, and that Nothing is what isNullStr receives.
+                    _FeedTrayStatus.Name = isNullStr(obj.SelectSingleNode("Name/text()", _xmlNsMgr))
+                    _FeedTrayStatus.PaperStatus = isNullStr(obj.SelectSingleNode("PaperStatus/text()", _xmlNsMgr))
+                    _FeedTrayStatus.PaperType = isNullStr(obj.SelectSingleNode("PaperType/text()", _xmlNsMgr))
+                    _FeedTrayStatus.Remain = isNullStr(obj.SelectSingleNode("Remain/text()", _xmlNsMgr))
+                    _FeedTrayStatus.TemporaryRescue = isNullStr(obj.SelectSingleNode("TemporaryRescue/text()", _xmlNsMgr))
+                    _FeedTrayStatus.Type = isNullStr(obj.SelectSingleNode("Type/text()", _xmlNsMgr))
 
                     _FeedTrayStatus.PaperSize.SizeCode = isNullStr(
-                        obj.SelectNodes("//FeedTrayStatus/PaperSize/SizeCode/text()", _xmlNsMgr).Item(index))
+                        obj.SelectSingleNode("PaperSize/SizeCode/text()", _xmlNsMgr))
                     _FeedTrayStatus.PaperSize.FeedDirection = isNullStr(
-                        obj.SelectNodes("//FeedTrayStatus/PaperSize/FeedDirection/text()", _xmlNsMgr).Item(index))
+                        obj.SelectSingleNode("PaperSize/FeedDirection/text()", _xmlNsMgr))
 
                     FeedTrayStatusList.Add(_FeedTrayStatus.Copy)
 

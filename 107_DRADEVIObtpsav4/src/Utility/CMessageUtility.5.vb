@@ -342,18 +342,17 @@ Namespace Utility
                 For Each xNode In nodeCollection
                     FeedTrayStatus = New DataObjectV322.Device.AdminInfo.PartStatus.CFeedTrayStatus
 
-                    ' The // path searches the whole document, so index picks the index-th Name
-                    ' text in document order for the index-th tray. A tray lacking Name shifts the
-                    ' later names up by one.
-                    FeedTrayStatus.Name = isNullStr(xNode.SelectNodes("//FeedTrayStatus/Name/text()", xmlNS).Item(index))
-                    FeedTrayStatus.PaperStatus = isNullStr(xNode.SelectNodes("//FeedTrayStatus/PaperStatus/text()", xmlNS).Item(index))
-                    FeedTrayStatus.PaperType = isNullStr(xNode.SelectNodes("//FeedTrayStatus/PaperType/text()", xmlNS).Item(index))
-                    FeedTrayStatus.Remain = isNullStr(xNode.SelectNodes("//FeedTrayStatus/Remain/text()", xmlNS).Item(index))
-                    FeedTrayStatus.TemporaryRescue = isNullStr(xNode.SelectNodes("//FeedTrayStatus/TemporaryRescue/text()", xmlNS).Item(index))
-                    FeedTrayStatus.Type = isNullStr(xNode.SelectNodes("//FeedTrayStatus/Type/text()", xmlNS).Item(index))
+                    ' Each query runs within xNode, so every value is this tray's own. A missing or empty
+                    ' child has no text node, and that Nothing is what isNullStr receives.
+                    FeedTrayStatus.Name = isNullStr(xNode.SelectSingleNode("Name/text()", xmlNS))
+                    FeedTrayStatus.PaperStatus = isNullStr(xNode.SelectSingleNode("PaperStatus/text()", xmlNS))
+                    FeedTrayStatus.PaperType = isNullStr(xNode.SelectSingleNode("PaperType/text()", xmlNS))
+                    FeedTrayStatus.Remain = isNullStr(xNode.SelectSingleNode("Remain/text()", xmlNS))
+                    FeedTrayStatus.TemporaryRescue = isNullStr(xNode.SelectSingleNode("TemporaryRescue/text()", xmlNS))
+                    FeedTrayStatus.Type = isNullStr(xNode.SelectSingleNode("Type/text()", xmlNS))
 
-                    FeedTrayStatus.PaperSize.SizeCode = isNullStr(xNode.SelectNodes("//FeedTrayStatus/PaperSize/SizeCode/text()", xmlNS).Item(index))
-                    FeedTrayStatus.PaperSize.FeedDirection = isNullStr(xNode.SelectNodes("//FeedTrayStatus/PaperSize/FeedDirection/text()", xmlNS).Item(index))
+                    FeedTrayStatus.PaperSize.SizeCode = isNullStr(xNode.SelectSingleNode("PaperSize/SizeCode/text()", xmlNS))
+                    FeedTrayStatus.PaperSize.FeedDirection = isNullStr(xNode.SelectSingleNode("PaperSize/FeedDirection/text()", xmlNS))
 
                     FeedTrayStatusList.Add(FeedTrayStatus.Copy)
                     index = index + 1

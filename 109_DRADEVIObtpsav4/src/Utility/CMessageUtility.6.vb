@@ -507,21 +507,20 @@ Namespace Utility
                 FeedTrayStatusList = New DataObjectV54.Device.AdminInfo.PartStatus.CFeedTrayStatusList()
                 For Each item As XmlNode In tmpNodeList
                     tmpElement = New DataObjectV54.Device.AdminInfo.PartStatus.CFeedTrayStatus()
-                    ' This is a document-wide path indexed by position. Item(i) returns Nothing
-                    ' rather than throwing when fewer than i+1 matches exist, and that Nothing is
-                    ' handed to isNullStr.
-                    tmpElement.Name = isNullStr(item.SelectNodes("//FeedTrayStatus/Name/text()", nsmgr).Item(i))
-                    tmpElement.PaperStatus = isNullStr(item.SelectNodes("//FeedTrayStatus/PaperStatus/text()", nsmgr).Item(i))
-                    tmpElement.PaperType = isNullStr(item.SelectNodes("//FeedTrayStatus/PaperType/text()", nsmgr).Item(i))
-                    tmpElement.Remain = isNullStr(item.SelectNodes("//FeedTrayStatus/Remain/text()", nsmgr).Item(i))
-                    tmpElement.TemporaryRescue = isNullStr(item.SelectNodes("//FeedTrayStatus/TemporaryRescue/text()", nsmgr).Item(i))
-                    tmpElement.Type = isNullStr(item.SelectNodes("//FeedTrayStatus/Type/text()", nsmgr).Item(i))
+                    ' Each query runs within item, so every value is this tray's own. A missing or empty
+                    ' child has no text node, and that Nothing is what isNullStr receives.
+                    tmpElement.Name = isNullStr(item.SelectSingleNode("Name/text()", nsmgr))
+                    tmpElement.PaperStatus = isNullStr(item.SelectSingleNode("PaperStatus/text()", nsmgr))
+                    tmpElement.PaperType = isNullStr(item.SelectSingleNode("PaperType/text()", nsmgr))
+                    tmpElement.Remain = isNullStr(item.SelectSingleNode("Remain/text()", nsmgr))
+                    tmpElement.TemporaryRescue = isNullStr(item.SelectSingleNode("TemporaryRescue/text()", nsmgr))
+                    tmpElement.Type = isNullStr(item.SelectSingleNode("Type/text()", nsmgr))
 
                     'Set FeedTrayStatus/PaperSize/SizeCode information
-                    tmpElement.PaperSize.SizeCode = isNullStr(item.SelectNodes("//FeedTrayStatus/PaperSize/SizeCode/text()", nsmgr).Item(i))
+                    tmpElement.PaperSize.SizeCode = isNullStr(item.SelectSingleNode("PaperSize/SizeCode/text()", nsmgr))
 
                     'Set FeedTrayStatus/PaperSize/FeedDirection information
-                    tmpElement.PaperSize.FeedDirection = isNullStr(item.SelectNodes("//FeedTrayStatus/PaperSize/FeedDirection/text()", nsmgr).Item(i))
+                    tmpElement.PaperSize.FeedDirection = isNullStr(item.SelectSingleNode("PaperSize/FeedDirection/text()", nsmgr))
 
                     ' On an exception part-way, the caller keeps the new list holding the trays
                     ' added so far.

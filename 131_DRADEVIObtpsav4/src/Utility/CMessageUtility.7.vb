@@ -213,7 +213,7 @@ Namespace Utility
 #Region "DevicePartsStatus"
         ''' <summary>
         ''' Rebuilds FeedTrayStatusList as a new list and assigns it to the caller's variable.
-        ''' Fields pair by index across the document, as in SetWeeklyTimer. On failure the caller
+        ''' Each field is read from its own tray. On failure the caller
         ''' holds the entries read so far.
         ''' </summary>
         Public Shared Function SetDevicePartsStatus_FeedTray(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef FeedTrayStatusList As CFeedTrayStatusList) As Boolean
@@ -232,19 +232,19 @@ Namespace Utility
                 FeedTrayStatusList = New CFeedTrayStatusList
                 For Each xn As XmlNode In nodelist
                     FeedTrayStatus = New CFeedTrayStatus()
-                    FeedTrayStatus.Name = isNullStr(xn.SelectNodes("//FeedTrayStatus/Name/text()", nsMgr).Item(cnt))
+                    FeedTrayStatus.Name = isNullStr(xn.SelectSingleNode("Name/text()", nsMgr))
                     ' For 2nd solution
-                    FeedTrayStatus.PaperStatus = isNullStr(xn.SelectNodes("//FeedTrayStatus/PaperStatus/text()", nsMgr).Item(cnt))
+                    FeedTrayStatus.PaperStatus = isNullStr(xn.SelectSingleNode("PaperStatus/text()", nsMgr))
                     ' 2nd solution Add End
-                    FeedTrayStatus.PaperType = isNullStr(xn.SelectNodes("//FeedTrayStatus/PaperType/text()", nsMgr).Item(cnt))
-                    FeedTrayStatus.Remain = isNullStr(xn.SelectNodes("//FeedTrayStatus/Remain/text()", nsMgr).Item(cnt))
-                    FeedTrayStatus.TemporaryRescue = isNullStr(xn.SelectNodes("//FeedTrayStatus/TemporaryRescue/text()", nsMgr).Item(cnt))
-                    FeedTrayStatus.Type = isNullStr(xn.SelectNodes("//FeedTrayStatus/Type/text()", nsMgr).Item(cnt))
+                    FeedTrayStatus.PaperType = isNullStr(xn.SelectSingleNode("PaperType/text()", nsMgr))
+                    FeedTrayStatus.Remain = isNullStr(xn.SelectSingleNode("Remain/text()", nsMgr))
+                    FeedTrayStatus.TemporaryRescue = isNullStr(xn.SelectSingleNode("TemporaryRescue/text()", nsMgr))
+                    FeedTrayStatus.Type = isNullStr(xn.SelectSingleNode("Type/text()", nsMgr))
 
                     ' PaperSize is filled on the object created for this entry before the copy is
                     ' added.
-                    FeedTrayStatus.PaperSize.SizeCode = isNullStr(xn.SelectNodes("//FeedTrayStatus/PaperSize/SizeCode/text()", nsMgr).Item(cnt))
-                    FeedTrayStatus.PaperSize.FeedDirection = isNullStr(xn.SelectNodes("//FeedTrayStatus/PaperSize/FeedDirection/text()", nsMgr).Item(cnt))
+                    FeedTrayStatus.PaperSize.SizeCode = isNullStr(xn.SelectSingleNode("PaperSize/SizeCode/text()", nsMgr))
+                    FeedTrayStatus.PaperSize.FeedDirection = isNullStr(xn.SelectSingleNode("PaperSize/FeedDirection/text()", nsMgr))
 
                     FeedTrayStatusList.Add(FeedTrayStatus.Copy())
                     cnt = cnt + 1

@@ -54,24 +54,18 @@ Namespace Utility
                 FeedTrayStatusList = New CFeedTrayStatusList
                 For Each childnode As XmlNode In nodeList
                     FeedTrayStatus = New CFeedTrayStatus
-                    ' A path starting with "//" searches the whole document even when called on
-                    ' childnode. Item(i) is therefore the i-th Name in document order, not the
-                    ' Name inside this tray. The fields line up only when every FeedTrayStatus
-                    ' carries each child once. For example, with three trays where the second
-                    ' lacks Name, the second entry gets the third tray's Name and Item(2) is
-                    ' Nothing.
-                    FeedTrayStatus.Name = isNullStr(childnode.SelectNodes("//FeedTrayStatus/Name/text()", namespaceManager).Item(i))
-                    FeedTrayStatus.PaperStatus = isNullStr(childnode.SelectNodes("//FeedTrayStatus/PaperStatus/text()", namespaceManager).Item(i))
-                    FeedTrayStatus.PaperType = isNullStr(childnode.SelectNodes("//FeedTrayStatus/PaperType/text()", namespaceManager).Item(i))
-                    FeedTrayStatus.Remain = isNullStr(childnode.SelectNodes("//FeedTrayStatus/Remain/text()", namespaceManager).Item(i))
-                    FeedTrayStatus.TemporaryRescue = isNullStr(childnode.SelectNodes("//FeedTrayStatus/TemporaryRescue/text()", namespaceManager).Item(i))
-                    FeedTrayStatus.Type = isNullStr(childnode.SelectNodes("//FeedTrayStatus/Type/text()", namespaceManager).Item(i))
-                    FeedTrayStatus.PaperSize.SizeCode = isNullStr(childnode.SelectNodes("//FeedTrayStatus/PaperSize/SizeCode/text()", namespaceManager).Item(i))
-                    FeedTrayStatus.PaperSize.FeedDirection = isNullStr(childnode.SelectNodes("//FeedTrayStatus/PaperSize/FeedDirection/text()", namespaceManager).Item(i))
+                    ' Each query runs within childnode, so every value is this tray's own. A missing or empty
+                    ' child has no text node, and that Nothing is what isNullStr receives.
+                    FeedTrayStatus.Name = isNullStr(childnode.SelectSingleNode("Name/text()", namespaceManager))
+                    FeedTrayStatus.PaperStatus = isNullStr(childnode.SelectSingleNode("PaperStatus/text()", namespaceManager))
+                    FeedTrayStatus.PaperType = isNullStr(childnode.SelectSingleNode("PaperType/text()", namespaceManager))
+                    FeedTrayStatus.Remain = isNullStr(childnode.SelectSingleNode("Remain/text()", namespaceManager))
+                    FeedTrayStatus.TemporaryRescue = isNullStr(childnode.SelectSingleNode("TemporaryRescue/text()", namespaceManager))
+                    FeedTrayStatus.Type = isNullStr(childnode.SelectSingleNode("Type/text()", namespaceManager))
+                    FeedTrayStatus.PaperSize.SizeCode = isNullStr(childnode.SelectSingleNode("PaperSize/SizeCode/text()", namespaceManager))
+                    FeedTrayStatus.PaperSize.FeedDirection = isNullStr(childnode.SelectSingleNode("PaperSize/FeedDirection/text()", namespaceManager))
                     'Uo^
                     FeedTrayStatusList.Add(FeedTrayStatus.Copy())
-                    ' i must advance once per node, in step with the loop, for the Item(i) lookups
-                    ' to point at this tray.
                     i = i + 1
                 Next
             Catch ex As Exception

@@ -540,18 +540,16 @@ Namespace Utility
                 FeedTrayStatusList = New DRADEVIO.bt.psa.v4.DataObjectV53.Device.AdminInfo.PartStatus.CFeedTrayStatusList
                 For Each innerNode As System.Xml.XmlNode In xmlNodeList
                     tmpFeedTrayStatus = New Device.AdminInfo.PartStatus.CFeedTrayStatus
-                    ' The lookups search the whole document and use index to pick the current
-                    ' element's value, so each FeedTrayStatus is expected to carry every child
-                    ' exactly once. XmlNodeList.Item returns Nothing past the last match, and that
-                    ' Nothing is what isNullStr receives.
-                    tmpFeedTrayStatus.Name = isNullStr(innerNode.SelectNodes("//FeedTrayStatus/Name/text()", xmlNSManager).Item(index))
-                    tmpFeedTrayStatus.PaperStatus = isNullStr(innerNode.SelectNodes("//FeedTrayStatus/PaperStatus/text()", xmlNSManager).Item(index))
-                    tmpFeedTrayStatus.PaperType = isNullStr(innerNode.SelectNodes("//FeedTrayStatus/PaperType/text()", xmlNSManager).Item(index))
-                    tmpFeedTrayStatus.Remain = isNullStr(innerNode.SelectNodes("//FeedTrayStatus/Remain/text()", xmlNSManager).Item(index))
-                    tmpFeedTrayStatus.TemporaryRescue = isNullStr(innerNode.SelectNodes("//FeedTrayStatus/TemporaryRescue/text()", xmlNSManager).Item(index))
-                    tmpFeedTrayStatus.Type = isNullStr(innerNode.SelectNodes("//FeedTrayStatus/Type/text()", xmlNSManager).Item(index))
-                    tmpFeedTrayStatus.PaperSize.SizeCode = isNullStr(innerNode.SelectNodes("//FeedTrayStatus/PaperSize/SizeCode/text()", xmlNSManager).Item(index))
-                    tmpFeedTrayStatus.PaperSize.FeedDirection = isNullStr(innerNode.SelectNodes("//FeedTrayStatus/PaperSize/FeedDirection/text()", xmlNSManager).Item(index))
+                    ' Each query runs within innerNode, so every value is this tray's own. A missing or empty
+                    ' child has no text node, and that Nothing is what isNullStr receives.
+                    tmpFeedTrayStatus.Name = isNullStr(innerNode.SelectSingleNode("Name/text()", xmlNSManager))
+                    tmpFeedTrayStatus.PaperStatus = isNullStr(innerNode.SelectSingleNode("PaperStatus/text()", xmlNSManager))
+                    tmpFeedTrayStatus.PaperType = isNullStr(innerNode.SelectSingleNode("PaperType/text()", xmlNSManager))
+                    tmpFeedTrayStatus.Remain = isNullStr(innerNode.SelectSingleNode("Remain/text()", xmlNSManager))
+                    tmpFeedTrayStatus.TemporaryRescue = isNullStr(innerNode.SelectSingleNode("TemporaryRescue/text()", xmlNSManager))
+                    tmpFeedTrayStatus.Type = isNullStr(innerNode.SelectSingleNode("Type/text()", xmlNSManager))
+                    tmpFeedTrayStatus.PaperSize.SizeCode = isNullStr(innerNode.SelectSingleNode("PaperSize/SizeCode/text()", xmlNSManager))
+                    tmpFeedTrayStatus.PaperSize.FeedDirection = isNullStr(innerNode.SelectSingleNode("PaperSize/FeedDirection/text()", xmlNSManager))
                     FeedTrayStatusList.Add(tmpFeedTrayStatus.Copy)
                     index = index + 1
                 Next

@@ -48,19 +48,16 @@ Partial Public Class CMessageUtility
 
             For Each node As XmlNode In xmlNodList
                 feedTrayStatus = New CFeedTrayStatus
-                ' The leading // makes each query search the whole document, not just node, so
-                ' Item(i) picks the i-th match in document order. Every FeedTrayStatus must carry
-                ' all of these children. If one lacks Name, later trays get shifted names. Past
-                ' the last match Item returns Nothing, and whatever isNullStr gives for Nothing is
-                ' stored.
-                feedTrayStatus.Name = isNullStr(node.SelectNodes("//FeedTrayStatus/Name/text()", xmlNsMgr).Item(i))             '---CHG SelectSingleNodeからSelectNodes＆index指定に変更
-                feedTrayStatus.PaperStatus = isNullStr(node.SelectNodes("//FeedTrayStatus/PaperStatus/text()", xmlNsMgr).Item(i))
-                feedTrayStatus.PaperType = isNullStr(node.SelectNodes("//FeedTrayStatus/PaperType/text()", xmlNsMgr).Item(i))
-                feedTrayStatus.Remain = isNullStr(node.SelectNodes("//FeedTrayStatus/Remain/text()", xmlNsMgr).Item(i))
-                feedTrayStatus.TemporaryRescue = isNullStr(node.SelectNodes("//FeedTrayStatus/TemporaryRescue/text()", xmlNsMgr).Item(i))
-                feedTrayStatus.Type = isNullStr(node.SelectNodes("//FeedTrayStatus/Type/text()", xmlNsMgr).Item(i))
-                feedTrayStatus.PaperSize.SizeCode = isNullStr(node.SelectNodes("//FeedTrayStatus/PaperSize/SizeCode/text()", xmlNsMgr).Item(i))
-                feedTrayStatus.PaperSize.FeedDirection = isNullStr(node.SelectNodes("//FeedTrayStatus/PaperSize/FeedDirection/text()", xmlNsMgr).Item(i))
+                ' Each query runs within node, so every value is this tray's own. A missing or empty
+                ' child has no text node, and that Nothing is what isNullStr receives.
+                feedTrayStatus.Name = isNullStr(node.SelectSingleNode("Name/text()", xmlNsMgr))
+                feedTrayStatus.PaperStatus = isNullStr(node.SelectSingleNode("PaperStatus/text()", xmlNsMgr))
+                feedTrayStatus.PaperType = isNullStr(node.SelectSingleNode("PaperType/text()", xmlNsMgr))
+                feedTrayStatus.Remain = isNullStr(node.SelectSingleNode("Remain/text()", xmlNsMgr))
+                feedTrayStatus.TemporaryRescue = isNullStr(node.SelectSingleNode("TemporaryRescue/text()", xmlNsMgr))
+                feedTrayStatus.Type = isNullStr(node.SelectSingleNode("Type/text()", xmlNsMgr))
+                feedTrayStatus.PaperSize.SizeCode = isNullStr(node.SelectSingleNode("PaperSize/SizeCode/text()", xmlNsMgr))
+                feedTrayStatus.PaperSize.FeedDirection = isNullStr(node.SelectSingleNode("PaperSize/FeedDirection/text()", xmlNsMgr))
                 FeedTrayStatusList.Add(feedTrayStatus.Copy)
                 i = i + 1
             Next

@@ -111,14 +111,14 @@ Partial Public Class CMessageUtility
             FeedTrayStatusList = New CFeedTrayStatusList
             For Each nd In xmlNodeList
                 Dim feedTrayStatus As New CFeedTrayStatus()
-                feedTrayStatus.Name = isNullStr(nd.SelectNodes("//FeedTrayStatus/Name/text()", xmlnsManager).Item(index))
-                feedTrayStatus.PaperStatus = isNullStr(nd.SelectNodes("//FeedTrayStatus/PaperStatus/text()", xmlnsManager).Item(index))
-                feedTrayStatus.PaperType = isNullStr(nd.SelectNodes("//FeedTrayStatus/PaperType/text()", xmlnsManager).Item(index))
-                feedTrayStatus.Remain = isNullStr(nd.SelectNodes("//FeedTrayStatus/Remain/text()", xmlnsManager).Item(index))
-                feedTrayStatus.TemporaryRescue = isNullStr(nd.SelectNodes("//FeedTrayStatus/TemporaryRescue/text()", xmlnsManager).Item(index))
-                feedTrayStatus.Type = isNullStr(nd.SelectNodes("//FeedTrayStatus/Type/text()", xmlnsManager).Item(index))
-                feedTrayStatus.PaperSize.SizeCode = isNullStr(nd.SelectNodes("//FeedTrayStatus/PaperSize/SizeCode/text()", xmlnsManager).Item(index))
-                feedTrayStatus.PaperSize.FeedDirection = isNullStr(nd.SelectNodes("//FeedTrayStatus/PaperSize/FeedDirection/text()", xmlnsManager).Item(index))
+                feedTrayStatus.Name = isNullStr(nd.SelectSingleNode("Name/text()", xmlnsManager))
+                feedTrayStatus.PaperStatus = isNullStr(nd.SelectSingleNode("PaperStatus/text()", xmlnsManager))
+                feedTrayStatus.PaperType = isNullStr(nd.SelectSingleNode("PaperType/text()", xmlnsManager))
+                feedTrayStatus.Remain = isNullStr(nd.SelectSingleNode("Remain/text()", xmlnsManager))
+                feedTrayStatus.TemporaryRescue = isNullStr(nd.SelectSingleNode("TemporaryRescue/text()", xmlnsManager))
+                feedTrayStatus.Type = isNullStr(nd.SelectSingleNode("Type/text()", xmlnsManager))
+                feedTrayStatus.PaperSize.SizeCode = isNullStr(nd.SelectSingleNode("PaperSize/SizeCode/text()", xmlnsManager))
+                feedTrayStatus.PaperSize.FeedDirection = isNullStr(nd.SelectSingleNode("PaperSize/FeedDirection/text()", xmlnsManager))
                 FeedTrayStatusList.Add(feedTrayStatus.Copy)
                 index += 1
 

@@ -241,16 +241,16 @@ Partial Public Class CMessageUtility
             FeedTrayStatusList = New DataObjectV62.Device.AdminInfo.PartStatus.CFeedTrayStatusList
             For Each xn As XmlNode In xmlNodeList
                 FeedTrayStatus = New DataObjectV62.Device.AdminInfo.PartStatus.CFeedTrayStatus
-                ' Item(t) is the t-th match in the whole document, not within xn, so each
-                ' FeedTrayStatus must carry every child exactly once for the fields to line up.
-                FeedTrayStatus.Name = isNullStr(xn.SelectNodes("//FeedTrayStatus/Name/text()", xmlNamespaceManager).Item(t))
-                FeedTrayStatus.PaperStatus = isNullStr(xn.SelectNodes("//FeedTrayStatus/PaperStatus/text()", xmlNamespaceManager).Item(t))
-                FeedTrayStatus.PaperType = isNullStr(xn.SelectNodes("//FeedTrayStatus/PaperType/text()", xmlNamespaceManager).Item(t))
-                FeedTrayStatus.Remain = isNullStr(xn.SelectNodes("//FeedTrayStatus/Remain/text()", xmlNamespaceManager).Item(t))
-                FeedTrayStatus.TemporaryRescue = isNullStr(xn.SelectNodes("//FeedTrayStatus/TemporaryRescue/text()", xmlNamespaceManager).Item(t))
-                FeedTrayStatus.Type = isNullStr(xn.SelectNodes("//FeedTrayStatus/Type/text()", xmlNamespaceManager).Item(t))
-                FeedTrayStatus.PaperSize.SizeCode = isNullStr(xn.SelectNodes("//FeedTrayStatus/PaperSize/SizeCode/text()", xmlNamespaceManager).Item(t))
-                FeedTrayStatus.PaperSize.FeedDirection = isNullStr(xn.SelectNodes("//FeedTrayStatus/PaperSize/FeedDirection/text()", xmlNamespaceManager).Item(t))
+                ' Each query runs within xn, so every value is this tray's own. A missing or empty
+                ' child has no text node, and that Nothing is what isNullStr receives.
+                FeedTrayStatus.Name = isNullStr(xn.SelectSingleNode("Name/text()", xmlNamespaceManager))
+                FeedTrayStatus.PaperStatus = isNullStr(xn.SelectSingleNode("PaperStatus/text()", xmlNamespaceManager))
+                FeedTrayStatus.PaperType = isNullStr(xn.SelectSingleNode("PaperType/text()", xmlNamespaceManager))
+                FeedTrayStatus.Remain = isNullStr(xn.SelectSingleNode("Remain/text()", xmlNamespaceManager))
+                FeedTrayStatus.TemporaryRescue = isNullStr(xn.SelectSingleNode("TemporaryRescue/text()", xmlNamespaceManager))
+                FeedTrayStatus.Type = isNullStr(xn.SelectSingleNode("Type/text()", xmlNamespaceManager))
+                FeedTrayStatus.PaperSize.SizeCode = isNullStr(xn.SelectSingleNode("PaperSize/SizeCode/text()", xmlNamespaceManager))
+                FeedTrayStatus.PaperSize.FeedDirection = isNullStr(xn.SelectSingleNode("PaperSize/FeedDirection/text()", xmlNamespaceManager))
                 FeedTrayStatusList.Add(FeedTrayStatus.Copy)
                 t += 1
             Next

@@ -277,19 +277,16 @@ Namespace Utility
                 For Each item In itemNodes
                     FeedTray = New Device.AdminInfo.PartStatus.CFeedTrayStatus
 
-                    ' Each query runs over the whole document, so Item(i) is the i-th text node
-                    ' anywhere, not the one inside item. An empty element has no text node, so a
-                    ' gap in one tray shifts the values of every later tray. When there are fewer
-                    ' text nodes than trays, Item(i) is Nothing and that Nothing is what isNullStr
-                    ' receives.
-                    FeedTray.Name = isNullStr(item.SelectNodes("//FeedTrayStatus/Name/text()", nsmgr).Item(i))
-                    FeedTray.PaperStatus = isNullStr(item.SelectNodes("//FeedTrayStatus/PaperStatus/text()", nsmgr).Item(i))
-                    FeedTray.PaperType = isNullStr(item.SelectNodes("//FeedTrayStatus/PaperType/text()", nsmgr).Item(i))
-                    FeedTray.Remain = isNullStr(item.SelectNodes("//FeedTrayStatus/Remain/text()", nsmgr).Item(i))
-                    FeedTray.TemporaryRescue = isNullStr(item.SelectNodes("//FeedTrayStatus/TemporaryRescue/text()", nsmgr).Item(i))
-                    FeedTray.Type = isNullStr(item.SelectNodes("//FeedTrayStatus/Type/text()", nsmgr).Item(i))
-                    FeedTray.PaperSize.SizeCode = isNullStr(item.SelectNodes("//FeedTrayStatus/PaperSize/SizeCode/text()", nsmgr).Item(i))
-                    FeedTray.PaperSize.FeedDirection = isNullStr(item.SelectNodes("//FeedTrayStatus/PaperSize/FeedDirection/text()", nsmgr).Item(i))
+                    ' Each query runs within item, so every value is this tray's own. A missing or empty
+                    ' child has no text node, and that Nothing is what isNullStr receives.
+                    FeedTray.Name = isNullStr(item.SelectSingleNode("Name/text()", nsmgr))
+                    FeedTray.PaperStatus = isNullStr(item.SelectSingleNode("PaperStatus/text()", nsmgr))
+                    FeedTray.PaperType = isNullStr(item.SelectSingleNode("PaperType/text()", nsmgr))
+                    FeedTray.Remain = isNullStr(item.SelectSingleNode("Remain/text()", nsmgr))
+                    FeedTray.TemporaryRescue = isNullStr(item.SelectSingleNode("TemporaryRescue/text()", nsmgr))
+                    FeedTray.Type = isNullStr(item.SelectSingleNode("Type/text()", nsmgr))
+                    FeedTray.PaperSize.SizeCode = isNullStr(item.SelectSingleNode("PaperSize/SizeCode/text()", nsmgr))
+                    FeedTray.PaperSize.FeedDirection = isNullStr(item.SelectSingleNode("PaperSize/FeedDirection/text()", nsmgr))
 
                     FeedTrayStatusList.Add(FeedTray.Copy)
 

@@ -256,21 +256,21 @@ Partial Public Class CMessageUtility
             For Each n In ftsl
                 fts = New DRADEVIO.bt.psa.v4.DataObjectV67.Device.AdminInfo.PartStatus.CFeedTrayStatus
                 'トレイ名称
-                fts.Name = isNullStr(n.SelectNodes("//FeedTrayStatus/Name/text()", nsmgr).Item(i))
+                fts.Name = isNullStr(n.SelectSingleNode("Name/text()", nsmgr))
                 'トレイ状態
-                fts.PaperStatus = isNullStr(n.SelectNodes("//FeedTrayStatus/PaperStatus/text()", nsmgr).Item(i))
+                fts.PaperStatus = isNullStr(n.SelectSingleNode("PaperStatus/text()", nsmgr))
                 '適用用紙タイプID
-                fts.PaperType = isNullStr(n.SelectNodes("//FeedTrayStatus/PaperType/text()", nsmgr).Item(i))
+                fts.PaperType = isNullStr(n.SelectSingleNode("PaperType/text()", nsmgr))
                 '残量
-                fts.Remain = isNullStr(n.SelectNodes("//FeedTrayStatus/Remain/text()", nsmgr).Item(i))
+                fts.Remain = isNullStr(n.SelectSingleNode("Remain/text()", nsmgr))
                 '補修設定
-                fts.TemporaryRescue = isNullStr(n.SelectNodes("//FeedTrayStatus/TemporaryRescue/text()", nsmgr).Item(i))
+                fts.TemporaryRescue = isNullStr(n.SelectSingleNode("TemporaryRescue/text()", nsmgr))
                 '種類
-                fts.Type = isNullStr(n.SelectNodes("//FeedTrayStatus/Type/text()", nsmgr).Item(i))
+                fts.Type = isNullStr(n.SelectSingleNode("Type/text()", nsmgr))
                 '用紙サイズ
-                fts.PaperSize.SizeCode = isNullStr(n.SelectNodes("//FeedTrayStatus/PaperSize/SizeCode/text()", nsmgr).Item(i))
+                fts.PaperSize.SizeCode = isNullStr(n.SelectSingleNode("PaperSize/SizeCode/text()", nsmgr))
                 '原稿給紙方向
-                fts.PaperSize.FeedDirection = isNullStr(n.SelectNodes("//FeedTrayStatus/PaperSize/FeedDirection/text()", nsmgr).Item(i))
+                fts.PaperSize.FeedDirection = isNullStr(n.SelectSingleNode("PaperSize/FeedDirection/text()", nsmgr))
                 FeedTrayStatusList.Add(fts.Copy())
                 i += 1
             Next
