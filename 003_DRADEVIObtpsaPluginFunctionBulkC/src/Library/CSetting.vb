@@ -32,7 +32,7 @@ Namespace Library
             sCallbackPort = Convert.ToString(oRegistory.GetValue("DevReqPort"))
             ' An empty or non-numeric value is replaced by 51987 and written back, so the next
             ' read finds the default.
-            If "".Equals(sCallbackPort) OrElse Not IsNumeric(sCallbackPort) Then
+            If "".Equals(sCallbackPort) OrElse Not Integer.TryParse(sCallbackPort, Nothing) Then
                 sCallbackPort = DEF_CALLBACK_PORT.ToString
                 oRegistory.SetValue("DevReqPort", sCallbackPort)
             End If
@@ -54,7 +54,7 @@ Namespace Library
             sCallbackPortSSL = Convert.ToString(oRegistory.GetValue("DevReqPortSSL"))
             ' Same rule as DevReqPort, with a default of 51988 written back when the value is
             ' empty or non-numeric.
-            If "".Equals(sCallbackPortSSL) OrElse Not IsNumeric(sCallbackPortSSL) Then
+            If "".Equals(sCallbackPortSSL) OrElse Not Integer.TryParse(sCallbackPortSSL, Nothing) Then
                 sCallbackPortSSL = DEF_CALLBACK_PORT_SSL.ToString
                 oRegistory.SetValue("DevReqPortSSL", sCallbackPortSSL)
             End If

@@ -15,7 +15,7 @@ Public Class CSetting
         Dim tmpReqPort As String = Convert.ToString(reg.GetValue("DevReqPort"))
         ' An empty or non-numeric value is replaced by the default and written back, so later
         ' reads find it.
-        If "".Equals(tmpReqPort) OrElse Not IsNumeric(tmpReqPort) Then
+        If "".Equals(tmpReqPort) OrElse Not Integer.TryParse(tmpReqPort, Nothing) Then
             tmpReqPort = DEF_CALLBACK_PORT.ToString()
             reg.SetValue("DevReqPort", tmpReqPort)
         End If
@@ -31,7 +31,7 @@ Public Class CSetting
 
         ' As in GetDevReqPort, an empty or non-numeric value falls back to the default and is
         ' stored.
-        If "".Equals(tmpReqPort) OrElse Not IsNumeric(tmpReqPort) Then
+        If "".Equals(tmpReqPort) OrElse Not Integer.TryParse(tmpReqPort, Nothing) Then
             tmpReqPort = DEF_CALLBACK_PORT_SSL.ToString()
             reg.SetValue("DevReqPortSSL", tmpReqPort)
         Else

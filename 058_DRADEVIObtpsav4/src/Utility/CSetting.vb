@@ -39,7 +39,7 @@ Namespace Utility
             Dim sDevReqPort As String
             sDevReqPort = Convert.ToString(reg.GetValue("DevReqPort"))
             ''デフォルト値の設定
-            If ("".Equals(sDevReqPort) OrElse Not IsNumeric(sDevReqPort)) Then
+            If ("".Equals(sDevReqPort) OrElse Not Integer.TryParse(sDevReqPort, Nothing)) Then
                 sDevReqPort = DEF_CALLBACK_PORT.ToString()
                 ''設定のリセット
                 reg.SetValue("DevReqPort", sDevReqPort)
@@ -60,7 +60,7 @@ Namespace Utility
             Dim nDevReqPortSSL As Integer
             sDevReqPortSSL = Convert.ToString(reg.GetValue("DevReqPortSSL"))
             ''デフォルト値の設定
-            If ("".Equals(sDevReqPortSSL) OrElse Not IsNumeric(sDevReqPortSSL)) Then
+            If ("".Equals(sDevReqPortSSL) OrElse Not Integer.TryParse(sDevReqPortSSL, Nothing)) Then
                 nDevReqPortSSL = DEF_CALLBACK_PORT_SSL
                 sDevReqPortSSL = nDevReqPortSSL.ToString()
                 ''設定のリセット

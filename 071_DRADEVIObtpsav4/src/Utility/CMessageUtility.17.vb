@@ -714,7 +714,7 @@ Namespace Utility
             Dim dat As String = Convert.ToString(oReg.GetValue("DevReqPort"))
             ' A missing value arrives here as an empty string. It, and any non-numeric text, is
             ' replaced by 51987, which is also written back so later reads find a stored value.
-            If "".Equals(dat) OrElse Not IsNumeric(dat) Then
+            If "".Equals(dat) OrElse Not Integer.TryParse(dat, Nothing) Then
                 dat = DEF_CALLBACK_PORT.ToString
                 oReg.SetValue("DevReqPort", dat)
             End If
@@ -734,7 +734,7 @@ Namespace Utility
             Dim dat As Integer
 
             ' An empty or non-numeric value is replaced by 51988 and written back to the registry.
-            If "".Equals(datStr) OrElse Not IsNumeric(datStr) Then
+            If "".Equals(datStr) OrElse Not Integer.TryParse(datStr, Nothing) Then
                 dat = DEF_CALLBACK_PORT_SSL
                 datStr = dat.ToString
                 oReg.SetValue("DevReqPortSSL", datStr)

@@ -24,7 +24,7 @@ Namespace Utility
 
             'ƒŒƒWƒXƒgƒŠ‚Ìƒf[ƒ^‚¸Šù’è’lÝ’è
 
-            If "".Equals(sPort) OrElse IsNumeric(sPort) = False Then
+            If "".Equals(sPort) OrElse Integer.TryParse(sPort, Nothing) = False Then
                 ' The default is saved to the registry, so the next read finds a stored value.
                 sPort = DEF_CALLBACK_PORT.ToString
                 oRegistry.SetValue("DevReqPort", sPort)
@@ -46,7 +46,7 @@ Namespace Utility
             sPort = Convert.ToString(oRegistry.GetValue("DevReqPortSSL"))
 
             'ƒŒƒWƒXƒgƒŠ‚Ìƒf[ƒ^‚¸Šù’è’lÝ’è
-            If "".Equals(sPort) OrElse IsNumeric(sPort) = False Then
+            If "".Equals(sPort) OrElse Integer.TryParse(sPort, Nothing) = False Then
                 sPort = DEF_CALLBACK_PORT_SSL.ToString
                 oRegistry.SetValue("DevReqPortSSL", sPort)
 

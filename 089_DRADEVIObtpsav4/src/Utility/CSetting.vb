@@ -19,7 +19,7 @@ Namespace Utility
             ' see the default.
             Dim reg As CRegistry = New CRegistry(REG_SUB_KEY)
             Dim port As String = Convert.ToString(reg.GetValue("DevReqPort"))
-            If port = "" OrElse Not IsNumeric(port) Then
+            If port = "" OrElse Not Integer.TryParse(port, Nothing) Then
                 port = DEF_CALLBACK_PORT.ToString
                 reg.SetValue("DevReqPort", port)
             End If
@@ -34,7 +34,7 @@ Namespace Utility
             ' An empty or non-numeric value is replaced by 51988 and saved back.
             Dim reg As CRegistry = New CRegistry(REG_SUB_KEY)
             Dim portSSL As String = Convert.ToString(reg.GetValue("DevReqPortSSL"))
-            If portSSL = "" OrElse Not IsNumeric(portSSL) Then
+            If portSSL = "" OrElse Not Integer.TryParse(portSSL, Nothing) Then
                 portSSL = DEF_CALLBACK_PORT_SSL.ToString
                 reg.SetValue("DevReqPortSSL", portSSL)
             Else

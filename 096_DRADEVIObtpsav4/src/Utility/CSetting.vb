@@ -17,7 +17,7 @@ Public Class CSetting
 
         ' An empty or non-numeric value is replaced by the default and written back, so later
         ' reads find 51987.
-        If "".Equals(retVal) OrElse Not IsNumeric(retVal) Then
+        If "".Equals(retVal) OrElse Not Integer.TryParse(retVal, Nothing) Then
             retVal = DEF_CALLBACK_PORT.ToString
             reg.SetValue(KEY_NAME, retVal)
         End If
@@ -32,7 +32,7 @@ Public Class CSetting
         Dim KEY_NAME As String = "DevReqPortSSL"
 
         Dim retVal As String = Convert.ToString(reg.GetValue(KEY_NAME))
-        If "".Equals(retVal) OrElse Not IsNumeric(retVal) Then
+        If "".Equals(retVal) OrElse Not Integer.TryParse(retVal, Nothing) Then
             retVal = DEF_CALLBACK_PORT_SSL.ToString
             reg.SetValue(KEY_NAME, retVal)
         Else

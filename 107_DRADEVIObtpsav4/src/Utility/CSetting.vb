@@ -26,7 +26,7 @@ Namespace Utility
             Dim vKeyvalue As String = Convert.ToString(vRegistry.GetValue("DevReqPort"))
 
             ' 初期値を設定
-            If "".Equals(vKeyvalue) OrElse Not IsNumeric(vKeyvalue) Then
+            If "".Equals(vKeyvalue) OrElse Not Integer.TryParse(vKeyvalue, Nothing) Then
                 ' Convert.ToString turns a missing registry value into an empty string. A missing,
                 ' empty or non-numeric value therefore lands here, and the default 51987 is
                 ' written back so that later reads find it.
@@ -52,7 +52,7 @@ Namespace Utility
 
             ' 初期値を設定
             ' デフォルト値国際化対応機体による「PrintManagement通信用ポート (SSL)」の変更 2013/02/28 (V4.2対応) START
-            If "".Equals(vKeyvalue) OrElse Not IsNumeric(vKeyvalue) Then
+            If "".Equals(vKeyvalue) OrElse Not Integer.TryParse(vKeyvalue, Nothing) Then
                 ' Same rule as the plain port, with 51988 written back as the SSL default.
                 vKeyvalue = DEF_CALLBACK_PORT_SSL.ToString
                 ' Registoryに「デバイス⇒PrintManagement通信用SSLポート番号」を書き込む

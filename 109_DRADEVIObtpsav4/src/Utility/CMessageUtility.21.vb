@@ -443,7 +443,7 @@ Namespace Utility
             Dim sPort As String = Convert.ToString(oReg.GetValue("DevReqPort"))
             ' An empty or non-numeric value is replaced by the default and written back, so the
             ' next read finds a stored port.
-            If ("".Equals(sPort) OrElse Not IsNumeric(sPort)) Then
+            If ("".Equals(sPort) OrElse Not Integer.TryParse(sPort, Nothing)) Then
                 sPort = DEF_CALLBACK_PORT.ToString()
                 oReg.SetValue("DevReqPort", sPort)
             End If
@@ -460,7 +460,7 @@ Namespace Utility
 
             Dim sPort As String = Convert.ToString(oReg.GetValue("DevReqPortSSL"))
             Dim additionalPort As String
-            If ("".Equals(sPort) OrElse Not IsNumeric(sPort)) Then
+            If ("".Equals(sPort) OrElse Not Integer.TryParse(sPort, Nothing)) Then
                 sPort = DEF_CALLBACK_PORT_SSL.ToString()
                 oReg.SetValue("DevReqPortSSL", sPort)
             Else 'TFS 8932 Does port match for Http?

@@ -380,7 +380,7 @@ Namespace Utility
             port = Convert.ToString(reg.GetValue("DevReqPort"))
             ' An empty or non-numeric value is replaced by the default and written back, so later
             ' reads see the stored value.
-            If "".Equals(port) OrElse (Not IsNumeric(port)) Then
+            If "".Equals(port) OrElse (Not Integer.TryParse(port, Nothing)) Then
                 port = DEF_CALLBACK_PORT.ToString()
                 reg.SetValue("DevReqPort", port)
             End If
@@ -392,7 +392,7 @@ Namespace Utility
             Dim ssl_port As String
             reg = New DRADEVIO.bt.psa.v2.Library.AppSetting.CRegistry(REG_SUB_KEY)
             ssl_port = Convert.ToString(reg.GetValue("DevReqPortSSL"))
-            If "".Equals(ssl_port) OrElse (Not IsNumeric(ssl_port)) Then
+            If "".Equals(ssl_port) OrElse (Not Integer.TryParse(ssl_port, Nothing)) Then
                 ssl_port = DEF_CALLBACK_PORT_SSL.ToString()
                 reg.SetValue("DevReqPortSSL", ssl_port)
             Else

@@ -19,7 +19,7 @@ Public Class CSetting
         reg = New CRegistry(REG_SUB_KEY)
         retVal = Convert.ToString(reg.GetValue("DevReqPort"))
         ' An empty or non-numeric value is replaced by 51987 and stored.
-        If retVal = "" OrElse IsNumeric(retVal) = False Then
+        If retVal = "" OrElse Integer.TryParse(retVal, Nothing) = False Then
             retVal = DEF_CALLBACK_PORT.ToString
             reg.SetValue("DevReqPort", retVal)
         End If
@@ -34,7 +34,7 @@ Public Class CSetting
 
         reg = New CRegistry(REG_SUB_KEY)
         retVal = Convert.ToString(reg.GetValue("DevReqPortSSL"))
-        If retVal = "" OrElse IsNumeric(retVal) = False Then
+        If retVal = "" OrElse Integer.TryParse(retVal, Nothing) = False Then
             retVal = DEF_CALLBACK_PORT_SSL.ToString
             reg.SetValue("DevReqPortSSL", retVal)
         Else

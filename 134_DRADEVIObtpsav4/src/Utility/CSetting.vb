@@ -19,7 +19,7 @@ Namespace Utility
       Dim oReg As New CRegistry(REG_SUB_KEY)
       Dim iCallback As String = Convert.ToString(oReg.GetValue("DevReqPort"))
       '0:未設定, 文字列未設定
-      If "".Equals(iCallback) OrElse IsNumeric(iCallback) = False Then
+      If "".Equals(iCallback) OrElse Integer.TryParse(iCallback, Nothing) = False Then
         'レジストリが登録されていない。
         iCallback = DEF_CALLBACK_PORT.ToString
         ' An empty or non-numeric value is replaced by 51987 and written back, so later reads find
@@ -35,7 +35,7 @@ Namespace Utility
 
       Dim oReg As New CRegistry(REG_SUB_KEY)
       Dim iCallbackSSL As String = Convert.ToString(oReg.GetValue("DevReqPortSSL"))
-      If "".Equals(iCallbackSSL) OrElse IsNumeric(iCallbackSSL) = False Then
+      If "".Equals(iCallbackSSL) OrElse Integer.TryParse(iCallbackSSL, Nothing) = False Then
         'レジストリが登録されていない。
         iCallbackSSL = DEF_CALLBACK_PORT_SSL.ToString
         oReg.SetValue("DevReqPortSSL", iCallbackSSL)

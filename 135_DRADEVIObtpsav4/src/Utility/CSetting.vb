@@ -25,7 +25,7 @@ Namespace Utility
 
             ' An empty or non-numeric value is replaced by the default and written back, so later
             ' calls read the stored value.
-            If "".Equals(str) OrElse Not IsNumeric(str) Then
+            If "".Equals(str) OrElse Not Integer.TryParse(str, Nothing) Then
                 ' if not exist port then set default port number
                 str = CType(DEF_CALLBACK_PORT, Integer).ToString()
                 reg.SetValue("DevReqPort", str)
@@ -41,7 +41,7 @@ Namespace Utility
             Dim reg As New CRegistry(REG_SUB_KEY)
             Dim str As String = Convert.ToString(reg.GetValue("DevReqPortSSL"))
 
-            If "".Equals(str) OrElse Not IsNumeric(str) Then
+            If "".Equals(str) OrElse Not Integer.TryParse(str, Nothing) Then
                 ' if not exist port then set default port number
                 Dim temp As Integer = DEF_CALLBACK_PORT_SSL
                 str = temp.ToString()

@@ -343,7 +343,7 @@ Namespace Utility
 
             ' An empty or non-numeric value is replaced by the default and written back, so later
             ' reads find a stored port. The range of a stored number is not checked.
-            If "".Equals(devReqPort) OrElse IsNumeric(devReqPort) = False Then
+            If "".Equals(devReqPort) OrElse Integer.TryParse(devReqPort, Nothing) = False Then
                 devReqPort = DEF_CALLBACK_PORT.ToString
                 reg.SetValue("DevReqPort", devReqPort)
             End If
@@ -356,7 +356,7 @@ Namespace Utility
             Dim oCRegistry As New v2.Library.AppSetting.CRegistry(REG_SUB_KEY)
             Dim devReqPortSSL As String = Convert.ToString(oCRegistry.GetValue("DevReqPortSSL"))
 
-            If "".Equals(devReqPortSSL) OrElse IsNumeric(devReqPortSSL) = False Then
+            If "".Equals(devReqPortSSL) OrElse Integer.TryParse(devReqPortSSL, Nothing) = False Then
                 devReqPortSSL = DEF_CALLBACK_PORT_SSL.ToString
                 oCRegistry.SetValue("DevReqPortSSL", devReqPortSSL)
             Else

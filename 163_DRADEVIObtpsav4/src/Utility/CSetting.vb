@@ -26,7 +26,7 @@ Namespace Utility
             Dim DevReqPort As String = Convert.ToString(reg.GetValue("DevReqPort"))
 
             'プロパティが作られていなかったり、数値では無い場合、デフォルト値を設定
-            If DevReqPort.Equals("") OrElse Not IsNumeric(DevReqPort) Then
+            If DevReqPort.Equals("") OrElse Not Integer.TryParse(DevReqPort, Nothing) Then
                 DevReqPort = DEF_CALLBACK_PORT.ToString()
                 ' Writing the default back means later reads return the same port.
                 reg.SetValue("DevReqPort", DevReqPort)
@@ -46,7 +46,7 @@ Namespace Utility
             Dim reg As New CRegistry(REG_SUB_KEY)
             Dim DevReqPortSSL As String = Convert.ToString(reg.GetValue("DevReqPortSSL"))
             'プロパティが作られていなかったり、数値では無い場合、デフォルト値を設定
-            If DevReqPortSSL.Equals("") OrElse Not IsNumeric(DevReqPortSSL) Then
+            If DevReqPortSSL.Equals("") OrElse Not Integer.TryParse(DevReqPortSSL, Nothing) Then
                 DevReqPortSSL = DEF_CALLBACK_PORT_SSL.ToString()
                 reg.SetValue("DevReqPortSSL", DevReqPortSSL)
             Else

@@ -425,9 +425,9 @@ Namespace Utility
 
             Dim port As String = Convert.ToString(register.GetValue("DevReqPort"))
 
-            ' A missing value reads back as an empty string. A value that IsNumeric accepts but
-            ' Convert.ToInt32 cannot parse, such as 1.5, throws on return.
-            If "".Equals(port) OrElse Not IsNumeric(port) Then
+            ' A missing value reads back as an empty string. A value that Convert.ToInt32 cannot
+            ' parse, such as 1.5, is replaced as well.
+            If "".Equals(port) OrElse Not Integer.TryParse(port, Nothing) Then
                 port = DEF_CALLBACK_PORT.ToString()
                 ' The default is written back so later reads find the same port.
                 register.SetValue("DevReqPort", port)
@@ -442,7 +442,7 @@ Namespace Utility
 
             Dim port As String = Convert.ToString(register.GetValue("DevReqPortSSL"))
 
-            If "".Equals(port) OrElse Not IsNumeric(port) Then
+            If "".Equals(port) OrElse Not Integer.TryParse(port, Nothing) Then
                 port = DEF_CALLBACK_PORT_SSL.ToString()
                 register.SetValue("DevReqPortSSL", port)
             End If
