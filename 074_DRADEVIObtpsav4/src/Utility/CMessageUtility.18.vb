@@ -548,10 +548,10 @@ Namespace Utility
 
                     ' The opening ServerList tag goes in only where a literal
                     ' </DnsSearchDomainList> appears, and the closing tag below goes in at every
-                    ' </Dns>. The count written is the literal 3, not the number of servers left
-                    ' after the empty-priority removal.
+                    ' </Dns>. The count written is the number of servers left after the
+                    ' empty-priority removal.
                     result = result.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList>" & _
-                            "<ServerList><ArraySize>3</ArraySize>")
+                            "<ServerList><ArraySize>" & If(CloneSetting.TcpipGeneral.Dns Is Nothing, 0, CloneSetting.TcpipGeneral.Dns.DNSServerList.Count).ToString & "</ArraySize>")
 
                     result = result.Replace("</Dns>", "</ServerList></Dns>")
 
