@@ -450,8 +450,8 @@ Namespace Utility
                     For Each Node In NodeList
                         MachineSetting = New CMachineSetting()
 
-                        If Not Node.SelectNodes("//Machine/Index/text()", ns).Item(nodeNO) Is Nothing Then
-                            MachineSetting.Index = Node.SelectNodes("//Machine/Index/text()", ns).Item(nodeNO).Value
+                        If Not Node.SelectSingleNode("Index/text()", ns) Is Nothing Then
+                            MachineSetting.Index = Node.SelectSingleNode("Index/text()", ns).Value
                         End If
 
                         ' "//Address" below Machine matches at any depth, so nodeNO pairs
