@@ -299,35 +299,33 @@ Namespace Utility
                 For Each node3 In node4
                     node = node3
                     timer = New CLearningTimer
-                    ' Item(num) returns Nothing when the document has fewer than num + 1 matches.
-                    ' Only then do the defaults ("Sun", "0") apply. A child missing from an
-                    ' earlier timer does not trigger a default; instead, each later timer picks up
-                    ' the next timer's value.
-                    node1 = xmlDoc.SelectNodes("//LearningTimer/Week/text()", name).Item(num)
+                    ' Each child is read from the current timer. A child missing from a timer
+                    ' gives Nothing, and the defaults ("Sun", "0") apply.
+                    node1 = node3.SelectSingleNode("Week/text()", name)
                     If (node1 Is Nothing) Then
                         timer.Week = "Sun"
                     Else
                         timer.Week = node1.Value
                     End If
-                    node1 = xmlDoc.SelectNodes("//LearningTimer/OnTime/Hour/text()", name).Item(num)
+                    node1 = node3.SelectSingleNode("OnTime/Hour/text()", name)
                     If (node1 Is Nothing) Then
                         timer.OnTime.Hour = "0"
                     Else
                         timer.OnTime.Hour = node1.Value
                     End If
-                    node1 = xmlDoc.SelectNodes("//LearningTimer/OnTime/Minute/text()", name).Item(num)
+                    node1 = node3.SelectSingleNode("OnTime/Minute/text()", name)
                     If (node1 Is Nothing) Then
                         timer.OnTime.Minute = "0"
                     Else
                         timer.OnTime.Minute = node1.Value
                     End If
-                    node1 = xmlDoc.SelectNodes("//LearningTimer/OffTime/Hour/text()", name).Item(num)
+                    node1 = node3.SelectSingleNode("OffTime/Hour/text()", name)
                     If (node1 Is Nothing) Then
                         timer.OffTime.Hour = "0"
                     Else
                         timer.OffTime.Hour = node1.Value
                     End If
-                    node1 = xmlDoc.SelectNodes("//LearningTimer/OffTime/Minute/text()", name).Item(num)
+                    node1 = node3.SelectSingleNode("OffTime/Minute/text()", name)
                     If (node1 Is Nothing) Then
                         timer.OffTime.Minute = "0"
                     Else
@@ -410,17 +408,17 @@ Namespace Utility
                 FeedTrayStatusList = New CFeedTrayStatusList
                 For Each node3 As XmlNode In node2
                     Dim FeedTrayStatus As New CFeedTrayStatus
-                    ' Item(num) gives Nothing when the document has fewer matches than the index.
-                    ' That value goes to isNullStr rather than being dereferenced here, so a
-                    ' missing child does not throw at this point.
-                    FeedTrayStatus.Name = isNullStr(node3.SelectNodes("//FeedTrayStatus/Name/text()", name).Item(num))
-                    FeedTrayStatus.PaperStatus = isNullStr(node3.SelectNodes("//FeedTrayStatus/PaperStatus/text()", name).Item(num))
-                    FeedTrayStatus.PaperType = isNullStr(node3.SelectNodes("//FeedTrayStatus/PaperType/text()", name).Item(num))
-                    FeedTrayStatus.Remain = isNullStr(node3.SelectNodes("//FeedTrayStatus/Remain/text()", name).Item(num))
-                    FeedTrayStatus.TemporaryRescue = isNullStr(node3.SelectNodes("//FeedTrayStatus/TemporaryRescue/text()", name).Item(num))
-                    FeedTrayStatus.Type = isNullStr(node3.SelectNodes("//FeedTrayStatus/Type/text()", name).Item(num))
-                    FeedTrayStatus.PaperSize.SizeCode = isNullStr(node3.SelectNodes("//FeedTrayStatus/PaperSize/SizeCode/text()", name).Item(num))
-                    FeedTrayStatus.PaperSize.FeedDirection = isNullStr(node3.SelectNodes("//FeedTrayStatus/PaperSize/FeedDirection/text()", name).Item(num))
+                    ' A child missing from this tray gives Nothing. That value goes to isNullStr
+                    ' rather than being dereferenced here, so a missing child does not throw at
+                    ' this point.
+                    FeedTrayStatus.Name = isNullStr(node3.SelectSingleNode("Name/text()", name))
+                    FeedTrayStatus.PaperStatus = isNullStr(node3.SelectSingleNode("PaperStatus/text()", name))
+                    FeedTrayStatus.PaperType = isNullStr(node3.SelectSingleNode("PaperType/text()", name))
+                    FeedTrayStatus.Remain = isNullStr(node3.SelectSingleNode("Remain/text()", name))
+                    FeedTrayStatus.TemporaryRescue = isNullStr(node3.SelectSingleNode("TemporaryRescue/text()", name))
+                    FeedTrayStatus.Type = isNullStr(node3.SelectSingleNode("Type/text()", name))
+                    FeedTrayStatus.PaperSize.SizeCode = isNullStr(node3.SelectSingleNode("PaperSize/SizeCode/text()", name))
+                    FeedTrayStatus.PaperSize.FeedDirection = isNullStr(node3.SelectSingleNode("PaperSize/FeedDirection/text()", name))
                     FeedTrayStatusList.Add(FeedTrayStatus.Copy)
                     num = (num + 1)
                 Next
