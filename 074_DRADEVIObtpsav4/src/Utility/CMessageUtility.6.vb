@@ -430,8 +430,8 @@ Namespace Utility
 
         End Function
         ''' <summary>
-        ''' Rebuilds OutputTrayStatusList with one COutputTray per matched element. The same
-        ''' document-wide Item(num) pairing applies as in the feed tray method.
+        ''' Rebuilds OutputTrayStatusList with one COutputTray per matched element. Each tray's
+        ''' values are read from that tray, as in the feed tray method.
         ''' </summary>
         Public Shared Function SetDevicePartsStatus_OutputTray(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef OutputTrayStatusList As COutputTrayStatusList) As Boolean
             Dim item As XmlNode
@@ -455,8 +455,8 @@ Namespace Utility
                 OutputTrayStatusList = New COutputTrayStatusList
                 For Each node4 As XmlNode In node3
                     outputTray = New COutputTray
-                    outputTray.Status = isNullStr(node4.SelectNodes("//OutputTrayStatus/Status/text()", name).Item(num))
-                    outputTray.Type = isNullStr(node4.SelectNodes("//OutputTrayStatus/Type/text()", name).Item(num))
+                    outputTray.Status = isNullStr(node4.SelectSingleNode("Status/text()", name))
+                    outputTray.Type = isNullStr(node4.SelectSingleNode("Type/text()", name))
                     OutputTrayStatusList.Add(outputTray.Copy)
                     num = (num + 1)
                 Next
