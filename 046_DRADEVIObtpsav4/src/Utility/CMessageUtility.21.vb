@@ -426,9 +426,9 @@ Namespace Utility
                     ' added there would be renamed as well.
                     tcpipGeneral = tcpipGeneral.Replace("ServerList", "Server")
                     ' Opens a ServerList wrapper right after DnsSearchDomainList; the wrapper
-                    ' holds the DNS server elements that follow it. Its ArraySize is always 3,
-                    ' whatever the number of servers.
-                    tcpipGeneral = tcpipGeneral.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>3</ArraySize>")
+                    ' holds the DNS server elements that follow it. Its ArraySize is the
+                    ' number of servers.
+                    tcpipGeneral = tcpipGeneral.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>" & If(target_copy.TcpipGeneral.Dns Is Nothing, 0, target_copy.TcpipGeneral.Dns.DNSServerList.Count).ToString & "</ArraySize>")
                     ' Closes the wrapper just before the end of Dns.
                     tcpipGeneral = tcpipGeneral.Replace("</Dns>", "</ServerList></Dns>")
 

@@ -182,9 +182,9 @@ Namespace Utility
                     ' added, so the ServerList tag inserted here keeps its name. Doing the rename
                     ' later would turn it into Server. The rename is a plain substring replace, so
                     ' DNSServerList becomes DNSServer, and so does any element name or text value
-                    ' containing ServerList. The ArraySize written here is always 3, whatever
-                    ' number of DNS entries are left after trimming.
-                    tcpGensxml = tcpGensxml.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>3</ArraySize>")
+                    ' containing ServerList. The ArraySize written here is the
+                    ' number of DNS entries left after trimming.
+                    tcpGensxml = tcpGensxml.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>" & If(targetCopy.TcpipGeneral.Dns Is Nothing, 0, targetCopy.TcpipGeneral.Dns.DNSServerList.Count).ToString & "</ArraySize>")
                     ' This closes the ServerList opened in the step above. The wrapper takes in
                     ' everything between the end of DnsSearchDomainList and the end of Dns, so the
                     ' two replacements must stay together.

@@ -151,9 +151,9 @@ Namespace Utility
                     xmlRslt = xmlRslt.Replace("ServerList", "Server")
                     ' The ServerList wrapper opened here is closed by the next line. The result is
                     ' only balanced when </DnsSearchDomainList> and </Dns> each appear once.
-                    ' ArraySize is always 3, whatever number of DNS entries is left after the
+                    ' ArraySize is the number of DNS entries left after the
                     ' pruning above.
-                    xmlRslt = xmlRslt.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>3</ArraySize>")
+                    xmlRslt = xmlRslt.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>" & If(targetOriginal.TcpipGeneral.Dns Is Nothing, 0, targetOriginal.TcpipGeneral.Dns.DNSServerList.Count).ToString & "</ArraySize>")
                     xmlRslt = xmlRslt.Replace("</Dns>", "</ServerList></Dns>")
                 Catch ex As Exception
                 End Try

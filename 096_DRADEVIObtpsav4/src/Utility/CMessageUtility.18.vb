@@ -485,10 +485,9 @@ Namespace Utility
           '下記対応を行う
 
           msg = msg.Replace("ServerList", "Server")
-          ' The schema defines a fixed array of three servers whatever New_Target holds, so the
-          ' wrapper always carries ArraySize 3. If Dns was dropped as unchanged, there is no
-          ' DnsSearchDomainList tag and nothing is inserted.
-          msg = msg.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>3</ArraySize>")
+          ' The wrapper's ArraySize is the number of servers New_Target holds. If Dns was
+          ' dropped as unchanged, there is no DnsSearchDomainList tag and nothing is inserted.
+          msg = msg.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>" & If(New_Target.TcpipGeneral.Dns Is Nothing, 0, New_Target.TcpipGeneral.Dns.DNSServerList.Count).ToString & "</ArraySize>")
           msg = msg.Replace("</Dns>", "</ServerList></Dns>")
 
 

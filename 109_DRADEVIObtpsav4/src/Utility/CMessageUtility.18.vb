@@ -466,9 +466,9 @@ Namespace Utility
                     ' XServerList becomes XServer.
                     serializedXml = serializedXml.Replace("ServerList", "Server")
                     ' A new ServerList wrapper opens straight after the search domain list. Its
-                    ' size is always 3, however many DNS servers are left after the empty ones
+                    ' size is the number of DNS servers left after the empty ones
                     ' were removed above.
-                    serializedXml = serializedXml.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>3</ArraySize>")
+                    serializedXml = serializedXml.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>" & If(deviceNetworkSetting.TcpipGeneral.Dns Is Nothing, 0, deviceNetworkSetting.TcpipGeneral.Dns.DNSServerList.Count).ToString & "</ArraySize>")
                     ' Closes the wrapper opened above just before the end of Dns. If Dns was left
                     ' out because nothing changed, neither marker exists and the text is
                     ' unchanged.

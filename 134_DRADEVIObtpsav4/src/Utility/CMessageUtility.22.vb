@@ -364,10 +364,10 @@ Namespace Utility
 
                     ' dnsServerListを使用しないため（MFPでのバージョン差異防止のため）文字列の置換
                     targetString = targetString.Replace("ServerList", "Server")
-                    ' The new ServerList opens right after the search domain list, with a fixed
-                    ' ArraySize of 3 whatever the number of servers. If DnsSearchDomainList is
+                    ' The new ServerList opens right after the search domain list, with the
+                    ' number of servers as its ArraySize. If DnsSearchDomainList is
                     ' absent from the text, no opening tag is added here.
-                    targetString = targetString.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>3</ArraySize>")
+                    targetString = targetString.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>" & If(copyTarget.TcpipGeneral.Dns Is Nothing, 0, copyTarget.TcpipGeneral.Dns.DNSServerList.Count).ToString & "</ArraySize>")
                     ' This closes the ServerList opened above. When Dns was cleared as unchanged
                     ' there is no "</Dns>", so nothing is added.
                     targetString = targetString.Replace("</Dns>", "</ServerList></Dns>")

@@ -444,11 +444,11 @@ Namespace Utility
                     ' tags would be renamed too. It rewrites every match inside a name, so
                     ' DNSServerList becomes DNSServer and DNSIpv6ServerList becomes DNSIpv6Server.
                     _Message = _Message.Replace("ServerList", "Server")
-                    ' The servers are wrapped in a ServerList whose ArraySize is always 3,
-                    ' whatever number of DNS servers is left after the empty-priority ones are
+                    ' The servers are wrapped in a ServerList whose ArraySize is the
+                    ' number of DNS servers left after the empty-priority ones are
                     ' dropped. When the Dns section was removed, neither closing tag is present
                     ' and nothing is wrapped.
-                    _Message = _Message.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>3</ArraySize>")
+                    _Message = _Message.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>" & If(_copy.TcpipGeneral.Dns Is Nothing, 0, _copy.TcpipGeneral.Dns.DNSServerList.Count).ToString & "</ArraySize>")
 
                     _Message = _Message.Replace("</Dns>", "</ServerList></Dns>")
                 Catch ex As System.Exception

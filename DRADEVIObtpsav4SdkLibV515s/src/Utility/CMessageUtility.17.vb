@@ -306,10 +306,10 @@ Partial Public Class CMessageUtility
 
                 ' These are plain string replacements and hit every occurrence, including
                 ' substrings. The rename runs first so that the ServerList wrapper added on the
-                ' next line is not itself renamed to Server. The wrapper always carries ArraySize
-                ' 3, whatever number of servers is present.
+                ' next line is not itself renamed to Server. The wrapper's ArraySize is the
+                ' number of servers present.
                 strXmlSerial = strXmlSerial.Replace("ServerList", "Server")
-                strXmlSerial = strXmlSerial.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>3</ArraySize>")
+                strXmlSerial = strXmlSerial.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>" & If(newobj.TcpipGeneral.Dns Is Nothing, 0, newobj.TcpipGeneral.Dns.DNSServerList.Count).ToString & "</ArraySize>")
                 strXmlSerial = strXmlSerial.Replace("</Dns>", "</ServerList></Dns>")
             Catch ex As Exception
             End Try

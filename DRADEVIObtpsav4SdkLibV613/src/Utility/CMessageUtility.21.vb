@@ -284,8 +284,8 @@ Partial Public Class CMessageUtility
 				' or the ServerList wrapper they add would be renamed too.
 				strXmlOut = strXmlOut.Replace("ServerList", "Server")
 				' Wraps everything after the search domain list, up to the end of Dns, in one
-				' ServerList whose ArraySize is always 3, whatever number of servers remains.
-				strXmlOut = strXmlOut.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>3</ArraySize>")
+				' ServerList whose ArraySize is the number of servers that remain.
+				strXmlOut = strXmlOut.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>" & If(copied_target.TcpipGeneral.Dns Is Nothing, 0, copied_target.TcpipGeneral.Dns.DNSServerList.Count).ToString & "</ArraySize>")
 				strXmlOut = strXmlOut.Replace("</Dns>", "</ServerList></Dns>")
 			Catch e As Exception
 

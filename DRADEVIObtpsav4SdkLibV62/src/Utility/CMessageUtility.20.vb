@@ -325,7 +325,7 @@ Partial Public Class CMessageUtility
                 ' DNSIpv6Server. The rename must run before the next line, or the ServerList
                 ' wrapper added there would be renamed as well.
                 messageXml = messageXml.Replace("ServerList", "Server")
-                messageXml = messageXml.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>3</ArraySize>")
+                messageXml = messageXml.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>" & If(targetCopy.TcpipGeneral.Dns Is Nothing, 0, targetCopy.TcpipGeneral.Dns.DNSServerList.Count).ToString & "</ArraySize>")
                 messageXml = messageXml.Replace("</Dns>", "</ServerList></Dns>")
 
             Catch ex As Exception

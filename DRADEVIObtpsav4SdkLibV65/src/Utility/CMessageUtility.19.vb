@@ -344,9 +344,9 @@ Namespace Utility
                     context = context.Replace("ServerList", "Server")
                     ' This must run after the rename above; the other way round the ServerList
                     ' wrapper inserted here would be renamed too. The wrapper opens after the
-                    ' search domains and closes before </Dns>, and its ArraySize is a fixed 3, not
-                    ' a count of entries.
-                    context = context.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>3</ArraySize>")
+                    ' search domains and closes before </Dns>, and its ArraySize is the count of
+                    ' servers.
+                    context = context.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>" & If(newTarget.TcpipGeneral.Dns Is Nothing, 0, newTarget.TcpipGeneral.Dns.DNSServerList.Count).ToString & "</ArraySize>")
                     context = context.Replace("</Dns>", "</ServerList></Dns>")
 
                 Catch ex As Exception

@@ -337,8 +337,8 @@ Partial Public Class CMessageUtility
                 ' the next line, or the ServerList wrapper inserted there would be renamed too.
                 serializedTcp = serializedTcp.Replace("ServerList", "Server")
                 ' Everything after DnsSearchDomainList up to the end of Dns is wrapped in one
-                ' ServerList. Its ArraySize is fixed at 3, not counted.
-                serializedTcp = serializedTcp.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>3</ArraySize>")
+                ' ServerList. Its ArraySize is the number of servers.
+                serializedTcp = serializedTcp.Replace("</DnsSearchDomainList>", "</DnsSearchDomainList><ServerList><ArraySize>" & If(targetCopy.TcpipGeneral.Dns Is Nothing, 0, targetCopy.TcpipGeneral.Dns.DNSServerList.Count).ToString & "</ArraySize>")
                 serializedTcp = serializedTcp.Replace("</Dns>", "</ServerList></Dns>")
             Catch ex As Exception
             End Try
