@@ -274,9 +274,9 @@ Namespace Utility
                 OutputTrayStatusList = New Device.AdminInfo.PartStatus.COutputTrayStatusList
                 For Each node As XmlNode In xmlNodeList
                     outputTray = New Device.AdminInfo.PartStatus.COutputTray
-                    ' Status and Type are paired with the i-th match in the whole document.
-                    outputTray.Status = isNullStr(node.SelectNodes("//OutputTrayStatus/Status/text()", nsMgr).Item(i))
-                    outputTray.Type = isNullStr(node.SelectNodes("//OutputTrayStatus/Type/text()", nsMgr).Item(i))
+                    ' Status and Type are read from this tray's own element.
+                    outputTray.Status = isNullStr(node.SelectSingleNode("Status/text()", nsMgr))
+                    outputTray.Type = isNullStr(node.SelectSingleNode("Type/text()", nsMgr))
 
                     OutputTrayStatusList.Add(outputTray.Copy())
                     i = i + 1

@@ -442,8 +442,8 @@ Namespace Utility
                 For Each nOutputTray As Xml.XmlNode In OutputTrayList
                     tmpOutputTray = New DRADEVIO.bt.psa.v4.DataObjectV422.Device.AdminInfo.PartStatus.COutputTray
 
-                    tmpOutputTray.Status = isNullStr(nOutputTray.SelectNodes("//OutputTrayStatus/Status/text()", nsmgr).Item(i))
-                    tmpOutputTray.Type = isNullStr(nOutputTray.SelectNodes("//OutputTrayStatus/Type/text()", nsmgr).Item(i))
+                    tmpOutputTray.Status = isNullStr(nOutputTray.SelectSingleNode("Status/text()", nsmgr))
+                    tmpOutputTray.Type = isNullStr(nOutputTray.SelectSingleNode("Type/text()", nsmgr))
                     OutputTrayStatusList.Add(tmpOutputTray.Copy)
                     i += 1
                 Next

@@ -510,11 +510,10 @@ Namespace Utility
                 OutputTrayStatusList = New DRADEVIO.bt.psa.v4.DataObjectV42.Device.AdminInfo.PartStatus.COutputTrayStatusList
                 For Each xn In xList
                     OutputTray = New DRADEVIO.bt.psa.v4.DataObjectV42.Device.AdminInfo.PartStatus.COutputTray
-                    ' As in the feed-tray reader, the i-th Status and Type in the whole document
-                    ' are paired with the i-th matched node, or Nothing is passed on when there
-                    ' are fewer.
-                    OutputTray.Status = isNullStr(xn.SelectNodes("//OutputTrayStatus/Status/text()", xmlNameSpace).Item(i))
-                    OutputTray.Type = isNullStr(xn.SelectNodes("//OutputTrayStatus/Type/text()", xmlNameSpace).Item(i))
+                    ' As in the feed-tray reader, Status and Type are read from this tray's own
+                    ' element, or Nothing is passed on when the tray lacks one.
+                    OutputTray.Status = isNullStr(xn.SelectSingleNode("Status/text()", xmlNameSpace))
+                    OutputTray.Type = isNullStr(xn.SelectSingleNode("Type/text()", xmlNameSpace))
                     OutputTrayStatusList.Add(OutputTray.Copy())
                     i = i + 1
                 Next

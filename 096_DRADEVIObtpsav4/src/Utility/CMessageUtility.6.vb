@@ -605,10 +605,9 @@ Namespace Utility
 
                     _PartStatus = New Device.AdminInfo.PartStatus.COutputTray
 
-                    ' Status and Type are paired by position across the whole document, so every
-                    ' matched entry needs both for them to line up.
-                    _PartStatus.Status = isNullStr(obj.SelectNodes("//OutputTrayStatus/Status/text()", _xmlNsMgr).Item(index))
-                    _PartStatus.Type = isNullStr(obj.SelectNodes("//OutputTrayStatus/Type/text()", _xmlNsMgr).Item(index))
+                    ' Status and Type are read from this entry's own element.
+                    _PartStatus.Status = isNullStr(obj.SelectSingleNode("Status/text()", _xmlNsMgr))
+                    _PartStatus.Type = isNullStr(obj.SelectSingleNode("Type/text()", _xmlNsMgr))
 
                     OutputTrayStatusList.Add(_PartStatus.Copy)
 

@@ -406,10 +406,9 @@ Namespace Utility
                 For Each xNode In nodeCollection
                     OutputTrayStatus = New DataObjectV322.Device.AdminInfo.PartStatus.COutputTray
 
-                    ' As with the feed trays, the index-th Status and Type texts in the whole
-                    ' document are paired with the index-th element of the loop.
-                    OutputTrayStatus.Status = isNullStr(xNode.SelectNodes("//OutputTrayStatus/Status/text()", xmlNS).Item(index))
-                    OutputTrayStatus.Type = isNullStr(xNode.SelectNodes("//OutputTrayStatus/Type/text()", xmlNS).Item(index))
+                    ' As with the feed trays, Status and Type are read from the loop's own element.
+                    OutputTrayStatus.Status = isNullStr(xNode.SelectSingleNode("Status/text()", xmlNS))
+                    OutputTrayStatus.Type = isNullStr(xNode.SelectSingleNode("Type/text()", xmlNS))
 
                     OutputTrayStatusList.Add(OutputTrayStatus.Copy)
                     index = index + 1

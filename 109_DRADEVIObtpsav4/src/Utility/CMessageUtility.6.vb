@@ -568,8 +568,8 @@ Namespace Utility
 
                 For Each item As XmlNode In tmpNodeList
                     tmpElement = New DataObjectV54.Device.AdminInfo.PartStatus.COutputTray()
-                    tmpElement.Status = isNullStr(item.SelectNodes("//OutputTrayStatus/Status/text()", nsmgr).Item(i))
-                    tmpElement.Type = isNullStr(item.SelectNodes("//OutputTrayStatus/Type/text()", nsmgr).Item(i))
+                    tmpElement.Status = isNullStr(item.SelectSingleNode("Status/text()", nsmgr))
+                    tmpElement.Type = isNullStr(item.SelectSingleNode("Type/text()", nsmgr))
 
                     OutputTrayStatusList.Add(CType(tmpElement.Copy, DataObjectV54.Device.AdminInfo.PartStatus.COutputTray))
                     i = i + 1

@@ -287,8 +287,8 @@ Partial Public Class CMessageUtility
             OutputTrayStatusList = New DataObjectV63.Device.AdminInfo.PartStatus.COutputTrayStatusList
             For Each xn As XmlNode In xmlNodeList
                 OutputTrayStatus = New DataObjectV63.Device.AdminInfo.PartStatus.COutputTray
-                OutputTrayStatus.Status = isNullStr(xn.SelectNodes("//OutputTrayStatus/Status/text()", xmlNamespaceManager).Item(t))
-                OutputTrayStatus.Type = isNullStr(xn.SelectNodes("//OutputTrayStatus/Type/text()", xmlNamespaceManager).Item(t))
+                OutputTrayStatus.Status = isNullStr(xn.SelectSingleNode("Status/text()", xmlNamespaceManager))
+                OutputTrayStatus.Type = isNullStr(xn.SelectSingleNode("Type/text()", xmlNamespaceManager))
                 OutputTrayStatusList.Add(OutputTrayStatus.Copy)
                 t += 1
             Next

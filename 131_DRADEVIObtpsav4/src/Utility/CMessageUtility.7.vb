@@ -277,8 +277,8 @@ Namespace Utility
                 OutputTrayStatusList = New COutputTrayStatusList
                 For Each xn As XmlNode In nodelist
                     outputTrayStatus = New COutputTray()
-                    outputTrayStatus.Status = isNullStr(xn.SelectNodes("//OutputTrayStatus/Status/text()", nsMgr).Item(cnt))
-                    outputTrayStatus.Type = isNullStr(xn.SelectNodes("//OutputTrayStatus/Type/text()", nsMgr).Item(cnt))
+                    outputTrayStatus.Status = isNullStr(xn.SelectSingleNode("Status/text()", nsMgr))
+                    outputTrayStatus.Type = isNullStr(xn.SelectSingleNode("Type/text()", nsMgr))
 
                     OutputTrayStatusList.Add(outputTrayStatus.Copy())
                     cnt = cnt + 1

@@ -110,13 +110,11 @@ Namespace Utility
                     OutputTray = New COutputTray
                     ' Only trays whose Type is exactly "Main" are kept. The comparison is
                     ' case-sensitive, so "main" is skipped.
-                    If isNullStr(childnode.SelectNodes("//OutputTrayStatus/Type/text()", namespaceManager).Item(i)).Equals("Main") Then
-                        OutputTray.Type = isNullStr(childnode.SelectNodes("//OutputTrayStatus/Type/text()", namespaceManager).Item(i))
-                        OutputTray.Status = isNullStr(childnode.SelectNodes("//OutputTrayStatus/Status/text()", namespaceManager).Item(i))
+                    If isNullStr(childnode.SelectSingleNode("Type/text()", namespaceManager)).Equals("Main") Then
+                        OutputTray.Type = isNullStr(childnode.SelectSingleNode("Type/text()", namespaceManager))
+                        OutputTray.Status = isNullStr(childnode.SelectSingleNode("Status/text()", namespaceManager))
                         OutputTrayStatusList.Add(OutputTray.Copy())
                     End If
-                    ' i advances for skipped trays too, which keeps the document-wide Item(i)
-                    ' lookups aligned with the current node.
                     i = i + 1
                 Next
             Catch ex As Exception

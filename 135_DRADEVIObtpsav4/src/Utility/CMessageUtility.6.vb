@@ -155,8 +155,7 @@ Partial Public Class CMessageUtility
 
         Try
 
-            ' index pairs the n-th element with the n-th Status and Type text nodes in the whole
-            ' document, as in the feed tray method.
+            ' Status and Type are read from each element itself, as in the feed tray method.
             Dim index As Integer = 0
             xmlNodeList = targetXmlDoc.SelectNodes("//OutputTrayStatusList/OutputTrayStatus")
             Dim Otst As COutputTray
@@ -164,8 +163,8 @@ Partial Public Class CMessageUtility
             OutputTrayStatusList = New COutputTrayStatusList()
             For Each nd In xmlNodeList
                 Otst = New COutputTray
-                Otst.Status = isNullStr(nd.SelectNodes("//OutputTrayStatus/Status/text()", xmlnsManager).Item(index))
-                Otst.Type = isNullStr(nd.SelectNodes("//OutputTrayStatus/Type/text()", xmlnsManager).Item(index))
+                Otst.Status = isNullStr(nd.SelectSingleNode("Status/text()", xmlnsManager))
+                Otst.Type = isNullStr(nd.SelectSingleNode("Type/text()", xmlnsManager))
 
                 OutputTrayStatusList.Add(Otst.Copy)
                 index += 1

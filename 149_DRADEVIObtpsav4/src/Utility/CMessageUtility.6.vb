@@ -597,9 +597,9 @@ Namespace Utility
                 OutputTrayStatusList = New DRADEVIO.bt.psa.v4.DataObjectV53.Device.AdminInfo.PartStatus.COutputTrayStatusList
                 For Each innerNode As System.Xml.XmlNode In xmlNodeList
                     tmpOutputTrayStatus = New Device.AdminInfo.PartStatus.COutputTray
-                    ' Matches are document-wide and paired by index, as in the feed tray loop.
-                    tmpOutputTrayStatus.Status = isNullStr(innerNode.SelectNodes("//OutputTrayStatus/Status/text()", xmlNSManager).Item(index))
-                    tmpOutputTrayStatus.Type = isNullStr(innerNode.SelectNodes("//OutputTrayStatus/Type/text()", xmlNSManager).Item(index))
+                    ' Each value is read from this tray's own element, as in the feed tray loop.
+                    tmpOutputTrayStatus.Status = isNullStr(innerNode.SelectSingleNode("Status/text()", xmlNSManager))
+                    tmpOutputTrayStatus.Type = isNullStr(innerNode.SelectSingleNode("Type/text()", xmlNSManager))
                     OutputTrayStatusList.Add(tmpOutputTrayStatus.Copy)
                     index = index + 1
                 Next
@@ -645,7 +645,7 @@ Namespace Utility
                 TonerStatusList = New DRADEVIO.bt.psa.v4.DataObjectV53.Device.AdminInfo.PartStatus.CTonerStatusList
                 For Each innerNode As System.Xml.XmlNode In xmlNodeList
                     tmpTonerStatus = New Device.AdminInfo.PartStatus.CTonerStatus
-                    ' Matches are document-wide and paired by index, as in the feed tray loop.
+                    ' Matches are document-wide and paired by index.
                     ' Each TonerStatus is expected to carry every child exactly once.
                     tmpTonerStatus.Color = isNullStr(innerNode.SelectNodes("//TonerStatus/Color/text()", xmlNSManager).Item(index))
                     tmpTonerStatus.Exist = isNullStr(innerNode.SelectNodes("//TonerStatus/Exist/text()", xmlNSManager).Item(index))

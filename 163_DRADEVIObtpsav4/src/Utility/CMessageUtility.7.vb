@@ -97,13 +97,11 @@ Partial Public Class CMessageUtility
             For Each node As XmlNode In xmlNodList
                 OutputTray = New COutputTray
                 ' Only trays whose Type is exactly "Main" (case-sensitive) are added.
-                If (isNullStr(node.SelectNodes("//OutputTrayStatus/Type/text()", xmlNsMgr).Item(i)).Equals("Main")) Then
-                    OutputTray.Type = isNullStr(node.SelectNodes("//OutputTrayStatus/Type/text()", xmlNsMgr).Item(i))
-                    OutputTray.Status = isNullStr(node.SelectNodes("//OutputTrayStatus/Status/text()", xmlNsMgr).Item(i))
+                If (isNullStr(node.SelectSingleNode("Type/text()", xmlNsMgr)).Equals("Main")) Then
+                    OutputTray.Type = isNullStr(node.SelectSingleNode("Type/text()", xmlNsMgr))
+                    OutputTray.Status = isNullStr(node.SelectSingleNode("Status/text()", xmlNsMgr))
                     OutputTrayStatusList.Add(OutputTray.Copy)
                 End If
-                ' i advances for every node, including skipped non-Main trays, so the index stays
-                ' aligned with the document-wide matches.
                 i = i + 1
             Next
             Return True
@@ -146,7 +144,7 @@ Partial Public Class CMessageUtility
             '---CHG イテレータをインデックス付のforからforeachに変更
             For Each node As XmlNode In xmlNodList
                 tonerStatus = New CTonerStatus
-                ' This follows the same positional rule as the feed trays. Each TonerStatus needs
+                ' The lookups are paired by position in the whole document. Each TonerStatus needs
                 ' all five children for the values to stay with the right toner.
                 tonerStatus.Color = isNullStr(node.SelectNodes("//TonerStatus/Color/text()", xmlNsMgr).Item(i)) '---CHG SelectSingleNodeからSelectNodes＆index指定に変更
                 tonerStatus.Exist = isNullStr(node.SelectNodes("//TonerStatus/Exist/text()", xmlNsMgr).Item(i))

@@ -360,9 +360,8 @@ Namespace Utility
             Dim NodeComponent As XmlNode
             Try
                 Dim i As Integer = 0
-                ' Loop nodes are OutputTrayStatus elements under //OutputTrayStatusList. The
-                ' field lookups count every OutputTrayStatus in the document by position i, so
-                ' both sets must coincide for the pairing to hold.
+                ' Loop nodes are OutputTrayStatus elements under //OutputTrayStatusList, and the
+                ' fields are read from each loop node itself.
                 Dim OutputTrayStatusList_lst As XmlNodeList = xmldoc.SelectNodes("//OutputTrayStatusList/OutputTrayStatus")
                 OutputTrayStatusList = Nothing
                 ' The caller's variable is replaced, not appended to. A failure partway leaves the
@@ -370,8 +369,8 @@ Namespace Utility
                 OutputTrayStatusList = New COutputTrayStatusList
                 For Each OutputTrayStatusListNode As XmlNode In OutputTrayStatusList_lst
                     OutputTrayStatus = New COutputTray
-                    OutputTrayStatus.Status = isNullStr(OutputTrayStatusListNode.SelectNodes("//OutputTrayStatus/Status/text()", xns).Item(i))
-                    OutputTrayStatus.Type = isNullStr(OutputTrayStatusListNode.SelectNodes("//OutputTrayStatus/Type/text()", xns).Item(i))
+                    OutputTrayStatus.Status = isNullStr(OutputTrayStatusListNode.SelectSingleNode("Status/text()", xns))
+                    OutputTrayStatus.Type = isNullStr(OutputTrayStatusListNode.SelectSingleNode("Type/text()", xns))
                     OutputTrayStatusList.Add(OutputTrayStatus.Copy)
                     i = i + 1
                 Next

@@ -343,8 +343,8 @@ Namespace Utility
                 For Each item In itemNodes
                     OutputTray = New Device.AdminInfo.PartStatus.COutputTray
 
-                    OutputTray.Status = isNullStr(item.SelectNodes("//OutputTrayStatus/Status/text()", nsmgr).Item(i))
-                    OutputTray.Type = isNullStr(item.SelectNodes("//OutputTrayStatus/Type/text()", nsmgr).Item(i))
+                    OutputTray.Status = isNullStr(item.SelectSingleNode("Status/text()", nsmgr))
+                    OutputTray.Type = isNullStr(item.SelectSingleNode("Type/text()", nsmgr))
 
                     OutputTrayStatusList.Add(OutputTray.Copy)
 

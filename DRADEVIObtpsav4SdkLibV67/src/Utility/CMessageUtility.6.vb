@@ -316,8 +316,8 @@ Partial Public Class CMessageUtility
             For Each n In otsl
                 ots = New DRADEVIO.bt.psa.v4.DataObjectV67.Device.AdminInfo.PartStatus.COutputTray
                 'ステータス
-                ots.Status = isNullStr(n.SelectNodes("//OutputTrayStatus/Status/text()", nsmgr).Item(i))
-                ots.Type = isNullStr(n.SelectNodes("//OutputTrayStatus/Type/text()", nsmgr).Item(i))
+                ots.Status = isNullStr(n.SelectSingleNode("Status/text()", nsmgr))
+                ots.Type = isNullStr(n.SelectSingleNode("Type/text()", nsmgr))
                 OutputTrayStatusList.Add(ots.Copy())
                 i += 1
             Next
