@@ -107,35 +107,33 @@ Namespace Utility
 
 
                     LearningTimer = New Device.AdminSetting.Permanent.Parameter.CLearningTimer
-                    ' This is the same whole-document, by-position lookup. XmlNodeList.Item
-                    ' returns Nothing past the end, so a missing value falls back to a default
-                    ' instead of failing. For example, if the second of three timers has no Week,
-                    ' the second timer takes the third's Week and the third gets "Sun".
-                    xmlNode = xmlDoc.SelectNodes("//LearningTimer/Week/text()", nsMgr).Item(index2)
+                    ' Each value is read from this timer's own element. A value the timer lacks
+                    ' falls back to the default below instead of failing.
+                    xmlNode = node.SelectSingleNode("Week/text()", nsMgr)
                     If IsNothing(xmlNode) = True Then
                         LearningTimer.Week = "Sun"
                     Else
                         LearningTimer.Week = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectNodes("//LearningTimer/OnTime/Hour/text()", nsMgr).Item(index2)
+                    xmlNode = node.SelectSingleNode("OnTime/Hour/text()", nsMgr)
                     If IsNothing(xmlNode) = True Then
                         LearningTimer.OnTime.Hour = "0"
                     Else
                         LearningTimer.OnTime.Hour = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectNodes("//LearningTimer/OnTime/Minute/text()", nsMgr).Item(index2)
+                    xmlNode = node.SelectSingleNode("OnTime/Minute/text()", nsMgr)
                     If IsNothing(xmlNode) = True Then
                         LearningTimer.OnTime.Minute = "0"
                     Else
                         LearningTimer.OnTime.Minute = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectNodes("//LearningTimer/OffTime/Hour/text()", nsMgr).Item(index2)
+                    xmlNode = node.SelectSingleNode("OffTime/Hour/text()", nsMgr)
                     If IsNothing(xmlNode) = True Then
                         LearningTimer.OffTime.Hour = "0"
                     Else
                         LearningTimer.OffTime.Hour = xmlNode.Value
                     End If
-                    xmlNode = xmlDoc.SelectNodes("//LearningTimer/OffTime/Minute/text()", nsMgr).Item(index2)
+                    xmlNode = node.SelectSingleNode("OffTime/Minute/text()", nsMgr)
                     If IsNothing(xmlNode) = True Then
                         LearningTimer.OffTime.Minute = "0"
                     Else

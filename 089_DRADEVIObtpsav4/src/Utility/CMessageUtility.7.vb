@@ -123,35 +123,33 @@ Namespace Utility
                     xmlnode = item
 
                     OneLTL = New Device.AdminSetting.Permanent.Parameter.CLearningTimer
-                    ' This uses the same document-wide indexing as the weekly settings, but a
-                    ' missing value falls back to a default instead of failing. For example, with
-                    ' three timers and no Week in the first, timer 0 takes timer 1's Week, timer 1
-                    ' takes timer 2's, and timer 2 gets "Sun".
-                    Child = doc.SelectNodes("//LearningTimer/Week/text()", nsmgr).Item(j)
+                    ' Each value is read from this timer's own element. A value the timer lacks
+                    ' falls back to the default below instead of failing.
+                    Child = item.SelectSingleNode("Week/text()", nsmgr)
                     If Child Is Nothing Then
                         OneLTL.Week = "Sun"
                     Else
                         OneLTL.Week = Child.Value
                     End If
-                    Child = doc.SelectNodes("//LearningTimer/OnTime/Hour/text()", nsmgr).Item(j)
+                    Child = item.SelectSingleNode("OnTime/Hour/text()", nsmgr)
                     If Child Is Nothing Then
                         OneLTL.OnTime.Hour = "0"
                     Else
                         OneLTL.OnTime.Hour = Child.Value
                     End If
-                    Child = doc.SelectNodes("//LearningTimer/OnTime/Minute/text()", nsmgr).Item(j)
+                    Child = item.SelectSingleNode("OnTime/Minute/text()", nsmgr)
                     If Child Is Nothing Then
                         OneLTL.OnTime.Minute = "0"
                     Else
                         OneLTL.OnTime.Minute = Child.Value
                     End If
-                    Child = doc.SelectNodes("//LearningTimer/OffTime/Hour/text()", nsmgr).Item(j)
+                    Child = item.SelectSingleNode("OffTime/Hour/text()", nsmgr)
                     If Child Is Nothing Then
                         OneLTL.OffTime.Hour = "0"
                     Else
                         OneLTL.OffTime.Hour = Child.Value
                     End If
-                    Child = doc.SelectNodes("//LearningTimer/OffTime/Minute/text()", nsmgr).Item(j)
+                    Child = item.SelectSingleNode("OffTime/Minute/text()", nsmgr)
                     If Child Is Nothing Then
                         OneLTL.OffTime.Minute = "0"
                     Else

@@ -368,43 +368,41 @@ Namespace Utility
                     _xmlNode = obj
 
                     _LearningSetting = New Device.AdminSetting.Permanent.Parameter.CLearningTimer
-                    ' This uses the same document-wide pairing by position as the weekly settings,
-                    ' but a missing value falls back to a default instead of throwing. Example:
-                    ' with three LearningTimer entries where the second has no Week, the second
-                    ' takes the third's Week and the third gets "Sun".
-                    _xmlNode = _xmlDoc.SelectNodes("//LearningTimer/Week/text()", _xmlNsMgr).Item(index)
+                    ' Each value is read from this timer's own element. A value the timer lacks
+                    ' falls back to the default below instead of failing.
+                    _xmlNode = obj.SelectSingleNode("Week/text()", _xmlNsMgr)
                     If _xmlNode Is Nothing Then
                         _LearningSetting.Week = "Sun"
                     Else
-                        _LearningSetting.Week = _xmlDoc.SelectNodes("//LearningTimer/Week/text()", _xmlNsMgr).Item(index).Value
+                        _LearningSetting.Week = obj.SelectSingleNode("Week/text()", _xmlNsMgr).Value
                     End If
 
-                    _xmlNode = _xmlDoc.SelectNodes("//LearningTimer/OnTime/Hour/text()", _xmlNsMgr).Item(index)
+                    _xmlNode = obj.SelectSingleNode("OnTime/Hour/text()", _xmlNsMgr)
                     If _xmlNode Is Nothing Then
                         _LearningSetting.OnTime.Hour = "0"
                     Else
-                        _LearningSetting.OnTime.Hour = _xmlDoc.SelectNodes("//LearningTimer/OnTime/Hour/text()", _xmlNsMgr).Item(index).Value
+                        _LearningSetting.OnTime.Hour = obj.SelectSingleNode("OnTime/Hour/text()", _xmlNsMgr).Value
                     End If
 
-                    _xmlNode = _xmlDoc.SelectNodes("//LearningTimer/OnTime/Minute/text()", _xmlNsMgr).Item(index)
+                    _xmlNode = obj.SelectSingleNode("OnTime/Minute/text()", _xmlNsMgr)
                     If _xmlNode Is Nothing Then
                         _LearningSetting.OnTime.Minute = "0"
                     Else
-                        _LearningSetting.OnTime.Minute = _xmlDoc.SelectNodes("//LearningTimer/OnTime/Minute/text()", _xmlNsMgr).Item(index).Value
+                        _LearningSetting.OnTime.Minute = obj.SelectSingleNode("OnTime/Minute/text()", _xmlNsMgr).Value
                     End If
 
-                    _xmlNode = _xmlDoc.SelectNodes("//LearningTimer/OffTime/Hour/text()", _xmlNsMgr).Item(index)
+                    _xmlNode = obj.SelectSingleNode("OffTime/Hour/text()", _xmlNsMgr)
                     If _xmlNode Is Nothing Then
                         _LearningSetting.OffTime.Hour = "0"
                     Else
-                        _LearningSetting.OffTime.Hour = _xmlDoc.SelectNodes("//LearningTimer/OffTime/Hour/text()", _xmlNsMgr).Item(index).Value
+                        _LearningSetting.OffTime.Hour = obj.SelectSingleNode("OffTime/Hour/text()", _xmlNsMgr).Value
                     End If
 
-                    _xmlNode = _xmlDoc.SelectNodes("//LearningTimer/OffTime/Minute/text()", _xmlNsMgr).Item(index)
+                    _xmlNode = obj.SelectSingleNode("OffTime/Minute/text()", _xmlNsMgr)
                     If _xmlNode Is Nothing Then
                         _LearningSetting.OffTime.Minute = "0"
                     Else
-                        _LearningSetting.OffTime.Minute = _xmlDoc.SelectNodes("//LearningTimer/OffTime/Minute/text()", _xmlNsMgr).Item(index).Value
+                        _LearningSetting.OffTime.Minute = obj.SelectSingleNode("OffTime/Minute/text()", _xmlNsMgr).Value
                     End If
                     WeeklyTimer.LearningSetting.LearningTimerList.Add(_LearningSetting.Copy)
 

@@ -365,25 +365,23 @@ Namespace Utility
                 i = 0
                 For Each item1 As XmlNode In tmpNodeList
                     tempElement = New DataObjectV54.Device.AdminSetting.Permanent.Parameter.CLearningTimer
-                    ' This path also spans the whole document and is indexed by position. The
-                    ' default applies only when fewer than i+1 values exist. Example: with two
-                    ' timers where only the second has a Week, timer 0 takes that Week and timer 1
-                    ' gets "Sun".
-                    tmpNode = doc.SelectNodes("//LearningTimer/Week/text()", nsmgr).Item(i)
+                    ' Each value is read from this timer's own element. A value the timer lacks
+                    ' falls back to the default below instead of failing.
+                    tmpNode = item1.SelectSingleNode("Week/text()", nsmgr)
                     If (tmpNode Is Nothing) Then
                         tempElement.Week = "Sun"
                     Else
                         tempElement.Week = tmpNode.Value
                     End If
 
-                    tmpNode = doc.SelectNodes("//LearningTimer/OnTime/Hour/text()", nsmgr).Item(i)
+                    tmpNode = item1.SelectSingleNode("OnTime/Hour/text()", nsmgr)
                     If (tmpNode Is Nothing) Then
                         tempElement.OnTime.Hour = "0"
                     Else
                         tempElement.OnTime.Hour = tmpNode.Value
                     End If
 
-                    tmpNode = doc.SelectNodes("//LearningTimer/OnTime/Minute/text()", nsmgr).Item(i)
+                    tmpNode = item1.SelectSingleNode("OnTime/Minute/text()", nsmgr)
                     If (tmpNode Is Nothing) Then
                         tempElement.OnTime.Minute = "0"
                     Else
@@ -391,14 +389,14 @@ Namespace Utility
                     End If
 
 
-                    tmpNode = doc.SelectNodes("//LearningTimer/OffTime/Hour/text()", nsmgr).Item(i)
+                    tmpNode = item1.SelectSingleNode("OffTime/Hour/text()", nsmgr)
                     If (tmpNode Is Nothing) Then
                         tempElement.OffTime.Hour = "0"
                     Else
                         tempElement.OffTime.Hour = tmpNode.Value
                     End If
 
-                    tmpNode = doc.SelectNodes("//LearningTimer/OffTime/Minute/text()", nsmgr).Item(i)
+                    tmpNode = item1.SelectSingleNode("OffTime/Minute/text()", nsmgr)
                     If (tmpNode Is Nothing) Then
                         tempElement.OffTime.Minute = "0"
                     Else

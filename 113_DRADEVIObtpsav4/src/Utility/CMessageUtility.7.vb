@@ -112,7 +112,7 @@ Partial Public Class CMessageUtility
                 tmpLearningTimer = New DataObjectV63.Device.AdminSetting.Permanent.Parameter.CLearningTimer
 
                 'ちょっとキモいが、全要素OPTIONなので。
-                LearningSetting = xmlDocument.SelectNodes("//LearningTimer/Week/text()", xmlNamespaceManager).Item(n)
+                LearningSetting = xn.SelectSingleNode("Week/text()", xmlNamespaceManager)
 
                 If LearningSetting Is Nothing Then
                     ' Each missing part falls back on its own, so a timer with no child data at
@@ -122,7 +122,7 @@ Partial Public Class CMessageUtility
                     tmpLearningTimer.Week = LearningSetting.Value
                 End If
 
-                LearningSetting = xmlDocument.SelectNodes("//LearningTimer/OnTime/Hour/text()", xmlNamespaceManager).Item(n)
+                LearningSetting = xn.SelectSingleNode("OnTime/Hour/text()", xmlNamespaceManager)
 
                 If LearningSetting Is Nothing Then
                     tmpLearningTimer.OnTime.Hour = "0"
@@ -131,7 +131,7 @@ Partial Public Class CMessageUtility
                 End If
 
 
-                LearningSetting = xmlDocument.SelectNodes("//LearningTimer/OnTime/Minute/text()", xmlNamespaceManager).Item(n)
+                LearningSetting = xn.SelectSingleNode("OnTime/Minute/text()", xmlNamespaceManager)
 
                 If LearningSetting Is Nothing Then
                     tmpLearningTimer.OnTime.Minute = "0"
@@ -139,7 +139,7 @@ Partial Public Class CMessageUtility
                     tmpLearningTimer.OnTime.Minute = LearningSetting.Value
                 End If
 
-                LearningSetting = xmlDocument.SelectNodes("//LearningTimer/OffTime/Hour/text()", xmlNamespaceManager).Item(n)
+                LearningSetting = xn.SelectSingleNode("OffTime/Hour/text()", xmlNamespaceManager)
 
                 If LearningSetting Is Nothing Then
                     tmpLearningTimer.OffTime.Hour = "0"
@@ -147,7 +147,7 @@ Partial Public Class CMessageUtility
                     tmpLearningTimer.OffTime.Hour = LearningSetting.Value
                 End If
 
-                LearningSetting = xmlDocument.SelectNodes("//LearningTimer/OffTime/Minute/text()", xmlNamespaceManager).Item(n)
+                LearningSetting = xn.SelectSingleNode("OffTime/Minute/text()", xmlNamespaceManager)
 
                 If LearningSetting Is Nothing Then
                     tmpLearningTimer.OffTime.Minute = "0"

@@ -106,39 +106,37 @@ Namespace Utility
                     node = xn
                     learnTimer = New CLearningTimer()
 
-                    ' These reads use the same document-wide indexing as the weekly settings. The
-                    ' difference is that a missing entry at cnt falls back to a default instead of
-                    ' failing. A short list therefore gives the trailing timers "Sun" and 0:00,
-                    ' while earlier timers may carry a later timer's values.
-                    node = doc.SelectNodes("//LearningTimer/Week/text()", nsMgr).Item(cnt)
+                    ' Each value is read from this timer's own element. A value the timer lacks
+                    ' falls back to the default below instead of failing.
+                    node = xn.SelectSingleNode("Week/text()", nsMgr)
                     If node Is Nothing Then
                         learnTimer.Week = "Sun"
                     Else
                         learnTimer.Week = node.Value
                     End If
 
-                    node = doc.SelectNodes("//LearningTimer/OnTime/Hour/text()", nsMgr).Item(cnt)
+                    node = xn.SelectSingleNode("OnTime/Hour/text()", nsMgr)
                     If node Is Nothing Then
                         learnTimer.OnTime.Hour = "0"
                     Else
                         learnTimer.OnTime.Hour = node.Value
                     End If
 
-                    node = doc.SelectNodes("//LearningTimer/OnTime/Minute/text()", nsMgr).Item(cnt)
+                    node = xn.SelectSingleNode("OnTime/Minute/text()", nsMgr)
                     If node Is Nothing Then
                         learnTimer.OnTime.Minute = "0"
                     Else
                         learnTimer.OnTime.Minute = node.Value
                     End If
 
-                    node = doc.SelectNodes("//LearningTimer/OffTime/Hour/text()", nsMgr).Item(cnt)
+                    node = xn.SelectSingleNode("OffTime/Hour/text()", nsMgr)
                     If node Is Nothing Then
                         learnTimer.OffTime.Hour = "0"
                     Else
                         learnTimer.OffTime.Hour = node.Value
                     End If
 
-                    node = doc.SelectNodes("//LearningTimer/OffTime/Minute/text()", nsMgr).Item(cnt)
+                    node = xn.SelectSingleNode("OffTime/Minute/text()", nsMgr)
                     If node Is Nothing Then
                         learnTimer.OffTime.Minute = "0"
                     Else

@@ -708,39 +708,37 @@ Namespace Utility
                     learningTimer = New DataObjectV74.Device.AdminSetting.Permanent.Parameter.CLearningTimer
                     With learningTimer
                         'LearningTimer-Weekを取得
-                        node = doc.SelectNodes("//LearningTimer/Week/text()", nsmgr).Item(count)
-                        ' Defaults apply by position, not by entry, because the lookup is
-                        ' document-wide. A LearningTimer without Week takes the next entry's Week,
-                        ' and only positions past the last Week node get "Sun". Example: timers
-                        ' with Week Mon, none and Wed end up as Mon, Wed and Sun.
+                        node = childNode.SelectSingleNode("Week/text()", nsmgr)
+                        ' The Week is read from this timer's own element; a timer without one gets
+                        ' "Sun". Example: timers with Week Mon, none and Wed end up as Mon, Sun, Wed.
                         If (node Is Nothing) Then
                             .Week = "Sun"
                         Else
                             .Week = node.Value
                         End If
                         'LearningTimer-OnTime-Hourを取得
-                        node = doc.SelectNodes("//LearningTimer/OnTime/Hour/text()", nsmgr).Item(count)
+                        node = childNode.SelectSingleNode("OnTime/Hour/text()", nsmgr)
                         If (node Is Nothing) Then
                             .OnTime.Hour = "0"
                         Else
                             .OnTime.Hour = node.Value
                         End If
                         'LearningTimer-OnTime-Minuteを取得
-                        node = doc.SelectNodes("//LearningTimer/OnTime/Minute/text()", nsmgr).Item(count)
+                        node = childNode.SelectSingleNode("OnTime/Minute/text()", nsmgr)
                         If (node Is Nothing) Then
                             .OnTime.Minute = "0"
                         Else
                             .OnTime.Minute = node.Value
                         End If
                         'LearningTimer-OffTime-Hourを取得
-                        node = doc.SelectNodes("//LearningTimer/OffTime/Hour/text()", nsmgr).Item(count)
+                        node = childNode.SelectSingleNode("OffTime/Hour/text()", nsmgr)
                         If (node Is Nothing) Then
                             .OffTime.Hour = "0"
                         Else
                             .OffTime.Hour = node.Value
                         End If
                         'LearningTimer-OffTime-Minuteを取得
-                        node = doc.SelectNodes("//LearningTimer/OffTime/Minute/text()", nsmgr).Item(count)
+                        node = childNode.SelectSingleNode("OffTime/Minute/text()", nsmgr)
                         If (node Is Nothing) Then
                             .OffTime.Minute = "0"
                         Else

@@ -391,11 +391,9 @@ Namespace Utility
                 For Each innerNode As System.Xml.XmlNode In tmpLearningNodeList
                     xmlNode = innerNode
                     temLearningTimer = New Device.AdminSetting.Permanent.Parameter.CLearningTimer
-                    ' This uses the same document-wide pairing by index as the weekly settings. A
-                    ' missing match falls back to a default instead of failing: Week becomes "Sun"
-                    ' and each hour or minute becomes "0". A child missing from an earlier
-                    ' LearningTimer still shifts the values of the ones after it.
-                    tmpNode = xmlDoc.SelectNodes("//LearningTimer/Week/text()", xmlNSManager).Item(index)
+                    ' Each value is read from this timer's own element. A value the timer lacks
+                    ' falls back to the default below instead of failing.
+                    tmpNode = innerNode.SelectSingleNode("Week/text()", xmlNSManager)
 
                     If tmpNode Is Nothing Then
                         temLearningTimer.Week = "Sun"
@@ -403,7 +401,7 @@ Namespace Utility
                         temLearningTimer.Week = tmpNode.Value
                     End If
 
-                    tmpNode = xmlDoc.SelectNodes("//LearningTimer/OnTime/Hour/text()", xmlNSManager).Item(index)
+                    tmpNode = innerNode.SelectSingleNode("OnTime/Hour/text()", xmlNSManager)
 
                     If tmpNode Is Nothing Then
                         temLearningTimer.OnTime.Hour = "0"
@@ -411,7 +409,7 @@ Namespace Utility
                         temLearningTimer.OnTime.Hour = tmpNode.Value
                     End If
 
-                    tmpNode = xmlDoc.SelectNodes("//LearningTimer/OnTime/Minute/text()", xmlNSManager).Item(index)
+                    tmpNode = innerNode.SelectSingleNode("OnTime/Minute/text()", xmlNSManager)
 
                     If tmpNode Is Nothing Then
                         temLearningTimer.OnTime.Minute = "0"
@@ -419,7 +417,7 @@ Namespace Utility
                         temLearningTimer.OnTime.Minute = tmpNode.Value
                     End If
 
-                    tmpNode = xmlDoc.SelectNodes("//LearningTimer/OffTime/Hour/text()", xmlNSManager).Item(index)
+                    tmpNode = innerNode.SelectSingleNode("OffTime/Hour/text()", xmlNSManager)
 
                     If tmpNode Is Nothing Then
                         temLearningTimer.OffTime.Hour = "0"
@@ -427,7 +425,7 @@ Namespace Utility
                         temLearningTimer.OffTime.Hour = tmpNode.Value
                     End If
 
-                    tmpNode = xmlDoc.SelectNodes("//LearningTimer/OffTime/Minute/text()", xmlNSManager).Item(index)
+                    tmpNode = innerNode.SelectSingleNode("OffTime/Minute/text()", xmlNSManager)
 
                     If tmpNode Is Nothing Then
                         temLearningTimer.OffTime.Minute = "0"

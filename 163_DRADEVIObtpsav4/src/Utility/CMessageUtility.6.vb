@@ -630,42 +630,39 @@ Namespace Utility
                     ''memory XPath start
                     xmlNode = xmlNodeChildD
                     learningTimerObj = New DataObjectV71.Device.AdminSetting.Permanent.Parameter.CLearningTimer
-                    ' XmlNodeList.Item returns Nothing past the end, so a missing field falls back
-                    ' to the defaults below ("Sun", "0") instead of throwing. The index is shared
-                    ' across the whole document, though. Example: if only the first of two timers
-                    ' lacks Week, timer 1 gets timer 2's Week and timer 2 defaults to "Sun".
-                    learningTimerObjNd = xmldoc.SelectNodes("//LearningTimer/Week/text()", nsmgr).Item(IntLoop)
+                    ' Each value is read from this timer's own element. A value the timer lacks
+                    ' falls back to the default below instead of failing.
+                    learningTimerObjNd = xmlNodeChildD.SelectSingleNode("Week/text()", nsmgr)
                     If learningTimerObjNd Is Nothing Then
                         learningTimerObj.Week = "Sun"
                     Else
                         learningTimerObj.Week = learningTimerObjNd.Value
                     End If
 
-                    ' The OnTime hour defaults to "0" by the same rule and has the same
-                    ' index-shift behaviour.
-                    learningTimerObjNd = xmldoc.SelectNodes("//LearningTimer/OnTime/Hour/text()", nsmgr).Item(IntLoop)
+                    ' The OnTime hour defaults to "0" by the same rule.
+                    learningTimerObjNd = xmlNodeChildD.SelectSingleNode("OnTime/Hour/text()", nsmgr)
                     If learningTimerObjNd Is Nothing Then
                         learningTimerObj.OnTime.Hour = "0"
                     Else
                         learningTimerObj.OnTime.Hour = learningTimerObjNd.Value
                     End If
 
-                    learningTimerObjNd = xmldoc.SelectNodes("//LearningTimer/OnTime/Minute/text()", nsmgr).Item(IntLoop)
+                    learningTimerObjNd = xmlNodeChildD.SelectSingleNode("OnTime/Minute/text()", nsmgr)
                     If learningTimerObjNd Is Nothing Then
                         learningTimerObj.OnTime.Minute = "0"
                     Else
                         learningTimerObj.OnTime.Minute = learningTimerObjNd.Value
                     End If
 
-                    ' The OffTime fields follow the same default and shifting rules.
-                    learningTimerObjNd = xmldoc.SelectNodes("//LearningTimer/OffTime/Hour/text()", nsmgr).Item(IntLoop)
+                    ' The OffTime fields follow the same default rule.
+                    learningTimerObjNd = xmlNodeChildD.SelectSingleNode("OffTime/Hour/text()", nsmgr)
                     If learningTimerObjNd Is Nothing Then
                         learningTimerObj.OffTime.Hour = "0"
                     Else
                         learningTimerObj.OffTime.Hour = learningTimerObjNd.Value
                     End If
 
-                    learningTimerObjNd = xmldoc.SelectNodes("//LearningTimer/OffTime/Minute/text()", nsmgr).Item(IntLoop)
+                    learningTimerObjNd = xmlNodeChildD.SelectSingleNode("OffTime/Minute/text()", nsmgr)
                     If learningTimerObjNd Is Nothing Then
                         learningTimerObj.OffTime.Minute = "0"
                     Else

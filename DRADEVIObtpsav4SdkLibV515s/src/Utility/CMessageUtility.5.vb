@@ -653,10 +653,9 @@ Partial Public Class CMessageUtility
 
                 newLearningTimer = New CLearningTimer
                 Dim LearningDay As System.Xml.XmlNode
-                ' This takes the count-th Week across the whole document. With fewer Week nodes
-                ' than LearningTimer elements, Item returns Nothing and "Sun" is used instead of
-                ' failing.
-                LearningDay = xmlDoc.SelectNodes("//LearningTimer/Week/text()", nsmgr).Item(count)
+                ' Each value is read from this timer's own element. A value the timer lacks
+                ' falls back to the default below instead of failing.
+                LearningDay = node.SelectSingleNode("Week/text()", nsmgr)
                 If LearningDay Is Nothing Then
                     ' "Sun" and the "0" values below are the defaults used when a value is absent.
                     ' They are not read from the device.
@@ -667,7 +666,7 @@ Partial Public Class CMessageUtility
 
 
                 'オンタイム時間
-                CompulsionNode = xmlDoc.SelectNodes("//LearningTimer/OnTime/Hour/text()", nsmgr).Item(count)
+                CompulsionNode = node.SelectSingleNode("OnTime/Hour/text()", nsmgr)
                 ' Hour and Minute fall back to "0" when the count-th value is absent. An
                 ' incomplete LearningTimer entry is therefore still added, not rejected.
                 If CompulsionNode Is Nothing Then
@@ -678,7 +677,7 @@ Partial Public Class CMessageUtility
 
 
                 'オンタイム分
-                CompulsionNode = xmlDoc.SelectNodes("//LearningTimer/OnTime/Minute/text()", nsmgr).Item(count)
+                CompulsionNode = node.SelectSingleNode("OnTime/Minute/text()", nsmgr)
 
                 If CompulsionNode Is Nothing Then
                     newLearningTimer.OnTime.Minute = "0" 'デフォルト値を設定
@@ -688,7 +687,7 @@ Partial Public Class CMessageUtility
 
 
                 'オフタイム時間
-                CompulsionNode = xmlDoc.SelectNodes("//LearningTimer/OffTime/Hour/text()", nsmgr).Item(count)
+                CompulsionNode = node.SelectSingleNode("OffTime/Hour/text()", nsmgr)
                 If CompulsionNode Is Nothing Then
                     newLearningTimer.OffTime.Hour = "0" 'デフォルト値を設定
                 Else
@@ -697,7 +696,7 @@ Partial Public Class CMessageUtility
 
 
                 'オフタイム分
-                CompulsionNode = xmlDoc.SelectNodes("//LearningTimer/OffTime/Minute/text()", nsmgr).Item(count)
+                CompulsionNode = node.SelectSingleNode("OffTime/Minute/text()", nsmgr)
                 If CompulsionNode Is Nothing Then
                     newLearningTimer.OffTime.Minute = "0" 'デフォルト値を設定
                 Else
@@ -706,8 +705,6 @@ Partial Public Class CMessageUtility
 
                 WeeklyTimer.LearningSetting.LearningTimerList.Add(newLearningTimer.Copy)
 
-                ' count must rise once per LearningTimer so the Item lookups stay aligned with the
-                ' loop.
                 count = count + 1
             Next
             '### 2011/06/21 Dev-12 Add(End)

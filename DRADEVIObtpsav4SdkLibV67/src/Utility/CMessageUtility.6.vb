@@ -115,39 +115,37 @@ Partial Public Class CMessageUtility
             For Each n3 In nl
                 nd = n3
                 wt = New DRADEVIO.bt.psa.v4.DataObjectV67.Device.AdminSetting.Permanent.Parameter.CLearningTimer
-                ' The lookup is document-wide and indexed by i, as for the weekly settings. A
-                ' missing node here does not throw: it shifts later values forward, and only the
-                ' final entries fall back to defaults. For example, with two timers where the
-                ' first has no Week, the first takes the second's Week and the second gets "Sun".
-                n1 = xmlDoc.SelectNodes("//LearningTimer/Week/text()", nsmgr).Item(i)
+                ' Each value is read from this timer's own element. A value the timer lacks
+                ' falls back to the default below instead of failing.
+                n1 = n3.SelectSingleNode("Week/text()", nsmgr)
                 If n1 Is Nothing Then
                     wt.Week = "Sun"
                 Else
                     wt.Week = n1.Value
                 End If
 
-                n1 = xmlDoc.SelectNodes("//LearningTimer/OnTime/Hour/text()", nsmgr).Item(i)
+                n1 = n3.SelectSingleNode("OnTime/Hour/text()", nsmgr)
                 If n1 Is Nothing Then
                     wt.OnTime.Hour = "0"
                 Else
                     wt.OnTime.Hour = n1.Value
                 End If
 
-                n1 = xmlDoc.SelectNodes("//LearningTimer/OnTime/Minute/text()", nsmgr).Item(i)
+                n1 = n3.SelectSingleNode("OnTime/Minute/text()", nsmgr)
                 If n1 Is Nothing Then
                     wt.OnTime.Minute = "0"
                 Else
                     wt.OnTime.Minute = n1.Value
                 End If
 
-                n1 = xmlDoc.SelectNodes("//LearningTimer/OffTime/Hour/text()", nsmgr).Item(i)
+                n1 = n3.SelectSingleNode("OffTime/Hour/text()", nsmgr)
                 If n1 Is Nothing Then
                     wt.OffTime.Hour = "0"
                 Else
                     wt.OffTime.Hour = n1.Value
                 End If
 
-                n1 = xmlDoc.SelectNodes("//LearningTimer/OffTime/Minute/text()", nsmgr).Item(i)
+                n1 = n3.SelectSingleNode("OffTime/Minute/text()", nsmgr)
                 If n1 Is Nothing Then
                     wt.OffTime.Minute = "0"
                 Else
