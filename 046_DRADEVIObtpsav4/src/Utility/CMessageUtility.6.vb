@@ -190,11 +190,9 @@ Namespace Utility
                     For Each subnode As XmlNode In nodes
 
                         machineSetting = New KqClass.Device.AdminSetting.Permanent.Parameter.CMachineSetting
-                        ' Same document-wide lookup as in the entry list. The Nth Machine takes
-                        ' the Nth Index text node anywhere below a Machine. Item returns Nothing
-                        ' when fewer Index texts exist than Machine elements, so the check leaves
-                        ' Index unset instead of failing.
-                        node = subnode.SelectNodes("//Machine/Index/text()", nsmgr).Item(index)
+                        ' The Index is read from this Machine's own element. A Machine without one
+                        ' keeps its Index unset.
+                        node = subnode.SelectSingleNode("Index/text()", nsmgr)
                         If node IsNot Nothing Then
                             machineSetting.Index = node.Value
                         End If

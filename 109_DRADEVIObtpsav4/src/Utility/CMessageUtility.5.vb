@@ -443,11 +443,9 @@ Namespace Utility
                 If Not nodes Is Nothing Then
                     For Each machineNode As XmlNode In nodes
                         MachineSetting = New DataObjectV54.Device.AdminSetting.Permanent.Parameter.CMachineSetting()
-                        ' "//Machine" matches Machine elements anywhere in the document, not only
-                        ' under MachineList. The i-th Index belongs to the i-th listed machine
-                        ' only if no other Machine element comes first. A missing Index leaves
-                        ' this field unset but shifts every later one.
-                        node = machineNode.SelectNodes("//Machine/Index/text()", namespaceManager).Item(i)
+                        ' The Index is read from this Machine's own element. A Machine without one
+                        ' keeps its Index unset.
+                        node = machineNode.SelectSingleNode("Index/text()", namespaceManager)
                         If Not node Is Nothing Then
                             MachineSetting.Index = node.Value
                         End If

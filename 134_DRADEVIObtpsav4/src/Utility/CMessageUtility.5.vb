@@ -744,16 +744,14 @@ Namespace Utility
                 If xmlnodes IsNot Nothing Then
                     For Each machineNode As Xml.XmlNode In xmlnodes
                         machineSetting = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.AdminSetting.Permanent.Parameter.CMachineSetting
-                        ' The paths search the whole document, and the i-th Machine takes the i-th
-                        ' Index text. A Machine without Index text shifts later indexes onto
-                        ' earlier machines. Item returns Nothing when the count runs short, which
-                        ' is checked here, so trailing machines keep default values.
-                        xmlNode = machineNode.SelectNodes("//Machine/Index/text()", xmlns).Item(i)
+                        ' The Index is read from this Machine's own element. A Machine without one
+                        ' keeps its Index unset.
+                        xmlNode = machineNode.SelectSingleNode("Index/text()", xmlns)
                         If xmlNode IsNot Nothing Then
                             machineSetting.Index = xmlNode.Value
                         End If
                         ' The double slash matches Address at any depth under a Machine, and those
-                        ' matches are paired by position as well.
+                        ' matches are paired by position.
                         xmlNode = machineNode.SelectNodes("//Machine//Address/text()", xmlns).Item(i)
                         If xmlNode IsNot Nothing Then
                             machineSetting.Address = xmlNode.Value

@@ -650,7 +650,7 @@ Partial Public Class CMessageUtility
             If machines IsNot Nothing Then
                 For Each nodeMachine As XmlNode In machines
                     machine = New Parameter.CMachineSetting
-                    node = nodeMachine.SelectNodes("//Machine/Index/text()", nsmgr).Item(j)
+                    node = nodeMachine.SelectSingleNode("Index/text()", nsmgr)
                     If node IsNot Nothing Then
                         machine.Index = node.Value
                     End If

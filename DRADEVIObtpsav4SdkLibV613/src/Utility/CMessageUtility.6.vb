@@ -218,7 +218,7 @@ Namespace Utility
 
                         'グループに登録されている機器のIndex、IPアドレスを取得
                         '機器IPアドレス設定を設定
-                        xmlNode = node.SelectNodes("//Machine/Index/text()", namespaceMGR).Item(Index)
+                        xmlNode = node.SelectSingleNode("Index/text()", namespaceMGR)
                         If xmlNode IsNot Nothing Then
                             MachineSetting.Index = xmlNode.Value
                         End If

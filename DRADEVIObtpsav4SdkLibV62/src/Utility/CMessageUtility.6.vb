@@ -103,16 +103,14 @@ Partial Public Class CMessageUtility
 
                     Machinesetting = New DataObjectV62.Device.AdminSetting.Permanent.Parameter.CMachineSetting
 
-                    ' The path starts with //, so it searches the whole document rather than item,
-                    ' and Item(count) picks the match at the loop position. With two Machine
-                    ' elements, the pass with count = 1 takes the second Index text node in the
-                    ' document. This pairing holds while each Machine carries exactly one Index.
-                    xmlnode = item.SelectNodes("//Machine/Index/text()", mng).Item(count)
+                    ' The Index is read from this Machine's own element. A Machine without one
+                    ' keeps its Index unset.
+                    xmlnode = item.SelectSingleNode("Index/text()", mng)
                     If Not xmlnode Is Nothing Then
                         Machinesetting.Index = xmlnode.Value
                     End If
 
-                    ' Address uses the same positional pairing, with // between Machine and
+                    ' Address is paired by position in the document, with // between Machine and
                     ' Address so the text may sit at any depth below Machine. Item returns Nothing
                     ' when count is past the last match, which leaves Address unset instead of
                     ' throwing.

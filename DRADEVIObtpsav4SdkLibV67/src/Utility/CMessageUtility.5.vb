@@ -106,16 +106,13 @@ Namespace Utility
 
                         MachineSettingData = New DataObjectV67.Device.AdminSetting.Permanent.Parameter.CMachineSetting
 
-                        ' The path starts with //, so it is evaluated against the whole document,
-                        ' not this Machine. Item(iCount) picks the iCount-th Index in document
-                        ' order, which pairs with the current Machine only while every Machine
-                        ' holds exactly one Index text. Item returns Nothing when iCount is past
-                        ' the end, and the check below absorbs that.
-                        UbiquitousPrintNode = MachineSettingNode.SelectNodes("//Machine/Index/text()", NsMgr).Item(iCount)
+                        ' The Index is read from this Machine's own element. A Machine without one
+                        ' keeps its Index unset.
+                        UbiquitousPrintNode = MachineSettingNode.SelectSingleNode("Index/text()", NsMgr)
                         If UbiquitousPrintNode IsNot Nothing Then
                             MachineSettingData.Index = UbiquitousPrintNode.Value
                         End If
-                        ' This is the same document-wide lookup as Index. The // before Address
+                        ' This lookup is document-wide, unlike Index. The // before Address
                         ' matches an Address at any depth under a Machine, so each Machine must
                         ' hold exactly one Address text for iCount to line up.
                         UbiquitousPrintNode = MachineSettingNode.SelectNodes("//Machine//Address/text()", NsMgr).Item(iCount)
