@@ -110,10 +110,8 @@ Namespace Utility
                             WinsServer.IpAddress = isNullStr(WinsServerNode.SelectNodes("//Server/IpAddress/text()", _
                                                                                         NamespaceManager).Item(LoopCounter))
                             'Priority
-                            If WinsServerNode.SelectNodes("//Server/Priority/text()", _
-                                                                                          NamespaceManager).Item(LoopCounter) IsNot Nothing Then
-                                WinsServer.Priority = isNullStr(WinsServerNode.SelectNodes("//Server/Priority/text()", _
-                                                                                             NamespaceManager).Item(LoopCounter))
+                            If WinsServerNode.SelectSingleNode("Priority/text()", NamespaceManager) IsNot Nothing Then
+                                WinsServer.Priority = isNullStr(WinsServerNode.SelectSingleNode("Priority/text()", NamespaceManager))
                             End If
 
                             .WinsServerList.Add(WinsServer.Copy)
