@@ -594,7 +594,7 @@ Partial Public Class CMessageUtility
 
             '隴鯉ｽｳ隰ｭ?ｻ繝ｻ?ｽｮ謔ｶ?ｽｰ?ｿ讓?｡ｩ?ｽ､?ｽｪ隰ｴ怜硬??
 
-            nPNode = soapXmlDoc.SelectSingleNode("//DateTime/Time/Year")
+            nPNode = soapXmlDoc.SelectSingleNode("//DateTime/Time/Year/text()")
             ' Each field is optional, and an absent one keeps its previous value. ComDateTime,
             ' TimeZone2 and SummerTime must already exist on the passed object, or the assignment
             ' throws and False is returned.
