@@ -130,4 +130,21 @@ Public Class SdkLibV55Tests
         Assert.Null(task.GetDevice("no such device"))
     End Sub
 
+    <Fact>
+    Public Sub LearningTimersAreReadFromEachTimersOwnEntry()
+        Dim weeklyTimer As New Device.AdminSetting.Permanent.CWeeklyTimer
+        ' The first learning timer has no Week.
+        Dim reply As String = "<AppResGetDevicePermanentSetting><WeeklyTimer><Enable>true</Enable>" &
+            "<LunchTime><Enable>false</Enable><OffTime><Hour>12</Hour><Minute>0</Minute></OffTime><OnTime><Hour>13</Hour><Minute>0</Minute></OnTime></LunchTime>" &
+            "<OverTime><Enable>false</Enable></OverTime><LearningSetting><LearningTimerList>" &
+            "<LearningTimer><OnTime><Hour>8</Hour><Minute>0</Minute></OnTime><OffTime><Hour>18</Hour><Minute>0</Minute></OffTime></LearningTimer>" &
+            "<LearningTimer><Week>Tue</Week><OnTime><Hour>9</Hour><Minute>30</Minute></OnTime><OffTime><Hour>17</Hour><Minute>0</Minute></OffTime></LearningTimer>" &
+            "</LearningTimerList></LearningSetting></WeeklyTimer></AppResGetDevicePermanentSetting>"
+
+        Assert.True(DRADEVIO.bt.psa.v4.Utility.CMessageUtility.SetWeeklyTimer(reply, "urn:test", weeklyTimer))
+        Dim timers As Device.AdminSetting.Permanent.Parameter.CLearningTimerListCollection = weeklyTimer.LearningSetting.LearningTimerList
+        Assert.Equal("Sun", timers(0).Week)
+        Assert.Equal("Tue", timers(1).Week)
+    End Sub
+
 End Class
