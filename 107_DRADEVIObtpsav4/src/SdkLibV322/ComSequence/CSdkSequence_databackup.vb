@@ -561,7 +561,7 @@ Namespace SdkLibV322.ComSequence
                                                              "<Name>{2}</Name>" & _
                                                              "<LockKey>{3}</LockKey>" & _
                                                              "</AppReqSetProgramPageName>", _
-                                                             m_AuthKey, .Index, .Name, m_LockKey)
+                                                             m_AuthKey, .Index, Utility.CMessageUtility.ToSafeHtml(.Name), m_LockKey)
 
                             myLogger.XmlLog("WriteProgramPageName_In", request)
                             Dim response As String = m_Req.Request("AppReqSetProgramPageName", _
