@@ -129,7 +129,7 @@ Public Class CDetailInfoWriteSequence
     ''' <summary>
     ''' Returns True only when every step is reached. Any early exit or exception leaves it False,
     ''' with LastError naming the failed step. The Finally block always unlocks a held lock, logs
-    ''' out and closes the logger.
+    ''' out after a successful login and closes the logger.
     ''' </summary>
     Public Function WriteDeviceInfo(ByVal _Device As MFP.CDevice, _
                                   ByVal m_DeviceManagementInfo As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo) As Boolean
@@ -156,8 +156,6 @@ Public Class CDetailInfoWriteSequence
                 Me.LastError = ESDKLIBERROR.CONNECT
                 Exit Function
             End If
-
-            LoginSuccess = True
 
             'デバイスログイン
             If Me.Login() = False Then
