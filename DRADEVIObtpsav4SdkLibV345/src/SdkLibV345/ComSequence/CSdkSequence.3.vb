@@ -217,8 +217,8 @@ Namespace SdkLibV345.ComSequence
                     If Abbr.SendConfiguration.AddressInfo.IsSmimeExist = False Then
                         Continue For
                     End If
-                    ' An exception while handling one entry is caught here. The loop moves on to
-                    ' the next entry, and the entry's temp file is still removed.
+                    ' An exception while handling one entry is caught and logged here. The loop
+                    ' moves on to the next entry, and the entry's temp file is still removed.
                     Try
 
                         ' The random suffix keeps this file name apart from any earlier run's
@@ -258,6 +258,7 @@ Namespace SdkLibV345.ComSequence
                             Return False
                         End If
                     Catch ex As Exception
+                        log("Get_SMIME", False)
                     Finally
                         ' Runs on every path out of the inner Try. The downloaded file is deleted
                         ' once SetAbbrSmime has had it.
@@ -338,8 +339,7 @@ Namespace SdkLibV345.ComSequence
                             'Call method: SetAbbrPhoto(レスポンス,NameSpace,FileName,Abbr)
                             log("GetAbbrPhoto", True, CResourceUtility.GetResourceMessage("Photo"))
                             ' The log line above is written before SetAbbrPhoto reads the file. If
-                            ' that call throws, the inner Catch hides the exception, and the entry
-                            ' is still logged as successful.
+                            ' that call throws, the inner Catch logs the failure after it.
                             CMessageUtility.SetAbbrPhoto(ResBody, m_MessageNamespace, fileName, Abbr)
                         Else
                             log("GetAbbrPhoto", False, CResourceUtility.GetResourceMessage("Photo"))
@@ -350,6 +350,7 @@ Namespace SdkLibV345.ComSequence
                             Return False
                         End If
                     Catch ex As Exception
+                        log("GetAbbrPhoto", False, CResourceUtility.GetResourceMessage("Photo"))
                     Finally
                         If File.Exists(fileName) Then
                             File.Delete(fileName)
@@ -433,6 +434,7 @@ Namespace SdkLibV345.ComSequence
                             Return False
                         End If
                     Catch ex As Exception
+                        log("GetProgramKeySmime", False, ProgramKey.KeyNo)
                     Finally
                         If File.Exists(fileName) Then
                             File.Delete(fileName)
