@@ -47,6 +47,8 @@ Public Class CAuthRestoreWriteLocal
         RaiseEvent NextProgress(10)
         If m_targetDevice Is Nothing Then
             m_ExecuteResult = False
+            RaiseEvent TakEnd()
+            Exit Sub
         End If
         ' The result copy is taken before WriteDeviceInfo changes the target device.
         m_ResultDevice = m_targetDevice.Copy()

@@ -62,6 +62,8 @@ Public Class CChangeAuthModeWriteLocal
 		RaiseEvent NextProgress(10)
 		If m_targetDevice Is Nothing Then
 			m_ExecuteResult = False
+			RaiseEvent TakEnd()
+			Return
 		End If
 		' The result device and the before data are copied before WriteDeviceInfo changes the
 		' target device.

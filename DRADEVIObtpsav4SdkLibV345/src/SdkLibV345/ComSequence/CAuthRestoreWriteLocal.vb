@@ -75,6 +75,8 @@ Public Class CAuthRestoreWriteLocal
         RaiseEvent NextProgress(10.0)
         If m_targetDevice Is Nothing Then
             m_ExecuteResult = False
+            RaiseEvent TakEnd()
+            Exit Sub
         End If
 
         '２）本体情報読込後、本体情報DataObject情報（CDevice）として取得する。

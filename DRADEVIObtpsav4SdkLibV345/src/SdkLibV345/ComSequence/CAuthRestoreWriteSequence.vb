@@ -95,6 +95,8 @@ Namespace SdkLibV345.ComSequence
             RaiseEvent NextProgress(10)
             If Me.m_targetDevice Is Nothing Then
                 Me.m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Return
             End If
 
             ' When counters may not be restored, each counter is reset to its defaults, but
