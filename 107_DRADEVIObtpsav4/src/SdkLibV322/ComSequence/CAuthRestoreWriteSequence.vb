@@ -329,7 +329,7 @@ Namespace SdkLibV322.ComSequence
                 ' 失敗した場合の処理（メッセージ出力）
                 LastError = ESDKLIBERROR.CONNECT
                 ' This returns before the Try below, so the Finally cleanup (unlock, logout, log
-                ' footer and Close) does not run for connect, login or support-function failures.
+                ' footer and Close) does not run for connect or login failures.
                 Return False
             End If
 
@@ -348,16 +348,16 @@ Namespace SdkLibV322.ComSequence
                 Threading.Thread.Sleep(AFTER_LOGIN_WAIT)
             End If
 
-            ' ③サポート機能取得
-            If Not GetDeviceInfo_SupportFunction() Then
-                ' 失敗した場合の処理（メッセージ出力）
-                LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
-                Return False
-            End If
-
             ' From here on, every exit, including the early Returns, runs the Finally block, which
             ' releases the device lock, logs out and closes the log.
             Try
+                ' ③サポート機能取得
+                If Not GetDeviceInfo_SupportFunction() Then
+                    ' 失敗した場合の処理（メッセージ出力）
+                    LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                    Return False
+                End If
+
                 ' ④デバイスのロック取得
                 If Not EnterDeviceLock() Then
                     ' 失敗した場合の処理（メッセージ出力）

@@ -262,7 +262,7 @@ Namespace SdkLibV40.ComSequence
             RaiseEvent NextProgress(20)
 
             Me.myLogger.LogHeader(CResourceUtility.GetResourceMessage("Common.Function.AuthRestore"))
-            ' Connect, login and support-function failures return before the Try. The Finally
+            ' Connect and login failures return before the Try. The Finally
             ' block's unlock, logout, super-restore record and log footer therefore do not run for
             ' them.
             If Not Me.Connect(Me.m_DeviceManagementInfo) Then
@@ -281,13 +281,13 @@ Namespace SdkLibV40.ComSequence
                 Thread.Sleep(Me.AFTER_LOGIN_WAIT) ' ログイン直後に複数のSOAPを呼び合うと機器がダウンするのでスリープを入れる
             End If
 
-            ' エラーチェック 2.3.4 サポート機能の取得
-            If Me.GetDeviceInfo_SupportFunction() = False Then
-                Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
-                Return False
-            End If
-
             Try
+                ' エラーチェック 2.3.4 サポート機能の取得
+                If Me.GetDeviceInfo_SupportFunction() = False Then
+                    Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                    Return False
+                End If
+
                 ' The lock is taken inside the Try, so ExitDeviceLock in Finally runs even when
                 ' locking failed.
                 If Me.EnterDeviceLock = False Then
