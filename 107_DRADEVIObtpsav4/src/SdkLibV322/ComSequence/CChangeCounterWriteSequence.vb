@@ -141,6 +141,7 @@ Namespace SdkLibV322.ComSequence
             RaiseEvent NextProgress(30)
             If Not Me.Login() Then
                 Me.LastError = ESDKLIBERROR.LOGIN
+                myLogger.Close()
                 Return False
             End If
 
@@ -153,6 +154,8 @@ Namespace SdkLibV322.ComSequence
 
             If Not Me.GetDeviceInfo_SupportFunction() Then
                 Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()
+                myLogger.Close()
                 Return False
             End If
 
