@@ -177,8 +177,10 @@ Namespace SdkLibV322.ComSequence
 
                 If auditlogStatus = EAuditLogStatus.Full Then
                     Dim _msgBox As New DRADEVIO.bt.psa.v4.SdkLibV322.Gui.Utility.CMessageBox()
-                    Me.progressResume()
+                    Me.progressSuspend()
                     CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
+                    Me.progressResume()
+                    Me.LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 ElseIf auditlogStatus = EAuditLogStatus.NearFull Then
                     Dim _msgBox As New DRADEVIO.bt.psa.v4.SdkLibV322.Gui.Utility.CMessageBox()
