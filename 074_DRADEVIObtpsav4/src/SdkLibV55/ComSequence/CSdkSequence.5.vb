@@ -179,6 +179,7 @@ Namespace SdkLibV55.ComSequence
                 Return True
 
             Catch ex As Exception
+                myLogger.XmlLog("GetGroupAbbr_Error", ex.ToString)
             End Try
             Return False
         End Function
@@ -421,6 +422,7 @@ Namespace SdkLibV55.ComSequence
                 Return True
 
             Catch ex As Exception
+                log("GetAuthPermanentSetting", False)
             End Try
             Return False
         End Function
@@ -577,7 +579,7 @@ Namespace SdkLibV55.ComSequence
                 Return True
 
             Catch ex As Exception
-                ' Only the write methods log failure on an exception. The read methods return
+                ' The write methods log failure on an exception. Most read methods return
                 ' False without logging.
                 log("WriteAuthDeviceSetting", False)
             End Try
