@@ -110,8 +110,7 @@ Partial Public MustInherit Class CSdkSequence
             ''システムメニュー
             '----------------------------------------------------------
             Dim sSystemMessage As String = CMessageUtility.GetPermanentSettingPanelMessage(m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel, m_MessageNamespace)
-            ' RequestItem "Panel" must match the Panel block built above, even though the guard
-            ' tests SystemPermanentSetting.
+            ' RequestItem "Panel" must match the Panel block built above.
             Dim RequestContents As String = "<AppReqSetDevicePermanentSetting><RequestItem>Panel</RequestItem><OperatorInfo><AuthKey>" & _
                                             m_AuthKey & _
                                             "</AuthKey></OperatorInfo><LockKey>" & _
