@@ -579,10 +579,10 @@ Namespace SdkLibV53.ComSequence
                 Dim iEY As Integer = .WorkingDaySettingList.GetEndYear
                 Dim iEM As Integer = .WorkingDaySettingList.GetEndMonth
                 For year As Integer = iSY To iEY
-                    ' One request is sent per (year, month) pair, and every year in the range uses
-                    ' the same iSM to iEM span. With iSY = iEY, iSM = 4 and iEM = 6, three
-                    ' requests go out for months 4, 5 and 6.
-                    For month As Integer = iSM To iEM
+                    ' One request is sent per (year, month) pair, from iSM of iSY through iEM of iEY.
+                    ' With iSY = iEY, iSM = 4 and iEM = 6, three requests go out for months 4, 5
+                    ' and 6.
+                    For month As Integer = If(year = iSY, iSM, 1) To If(year = iEY, iEM, 12)
                         Dim sWorkingDaySettingResponse As String
                         Dim sAppReq As String = CMessageUtility.GetWorkingDaySettingListMessage(Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.WorkingDaySetting.WorkingDaySettingList.GetMonthlySetting(year, month), m_MessageNamespace)
                         sSetWorkingDaySetting = String.Format("<AppReqSetWorkingDaySetting><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><Year>{2}</Year><Month>{3}</Month>{4}</AppReqSetWorkingDaySetting>", m_AuthKey, m_LockKey, year, month, sAppReq)

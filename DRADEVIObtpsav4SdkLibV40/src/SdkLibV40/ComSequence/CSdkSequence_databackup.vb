@@ -485,16 +485,16 @@ Namespace SdkLibV40.ComSequence
             Dim endMonth As Integer
             Dim endYear As Integer
 
-            ' Every year from startYear to endYear is sent the same month span, startMonth through
-            ' endMonth, one request per year-month pair. For example, 2 years and months 4 to 6
-            ' make 6 requests. Unlike the other writers there is no Try here, so an exception from
+            ' Every month from startMonth of startYear through endMonth of endYear is sent, one
+            ' request per year-month pair. For example, 11 of one year to 2 of the next make 4
+            ' requests. Unlike the other writers there is no Try here, so an exception from
             ' reading the list or sending a request reaches the caller instead of becoming False.
             startYear = m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.WorkingDaySetting.WorkingDaySettingList.GetStartYear
             startMonth = m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.WorkingDaySetting.WorkingDaySettingList.GetStartMonth
             endYear = m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.WorkingDaySetting.WorkingDaySettingList.GetEndYear
             endMonth = m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.WorkingDaySetting.WorkingDaySettingList.GetEndMonth
             For year = startYear To endYear
-                For month = startMonth To endMonth
+                For month = If(year = startYear, startMonth, 1) To If(year = endYear, endMonth, 12)
                     message = Utility.CMessageUtility.GetWorkingDaySettingListMessage(m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.WorkingDaySetting.WorkingDaySettingList.GetMonthlySetting(year, month), _
                                                                           m_MessageNamespace)
                     request = String.Format("<AppReqSetWorkingDaySetting>" & _

@@ -536,7 +536,7 @@ Namespace SdkLibV515s.ComSequence
                 Dim iStartMonth As Integer = .WorkingDaySettingList.GetEndMonth
 
                 For yearLoop As Integer = iStartYear To iEndYear
-                    For monthLoop As Integer = iEndMonth To iStartMonth
+                    For monthLoop As Integer = If(yearLoop = iStartYear, iEndMonth, 1) To If(yearLoop = iEndYear, iStartMonth, 12)
 
                         ' Each request carries only the monthly setting for that year and month,
                         ' and the Year and Month elements name it.

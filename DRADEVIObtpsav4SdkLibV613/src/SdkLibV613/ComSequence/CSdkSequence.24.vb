@@ -132,7 +132,7 @@ Namespace SdkLibV613.ComSequence
             ' Sends one request per year and month from the start to the end of the list. The
             ' first refusal ends the method with False.
             For k As Integer = sy To j
-                For l As Integer = sm To i
+                For l As Integer = If(k = sy, sm, 1) To If(k = j, i, 12)
                     body = CMessageUtility.GetWorkingDaySettingListMessage(m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.WorkingDaySetting.WorkingDaySettingList.GetMonthlySetting(k, l), m_MessageNamespace)
                     request = String.Format("<AppReqSetWorkingDaySetting><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><Year>{2}</Year><Month>{3}</Month>{4}</AppReqSetWorkingDaySetting>", m_AuthKey, m_LockKey, k, l, body)
                     myLogger.XmlLog("WriteWorkingDaySetting_In", request)

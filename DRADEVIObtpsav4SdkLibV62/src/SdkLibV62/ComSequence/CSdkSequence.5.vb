@@ -44,7 +44,7 @@ Namespace SdkLibV62.ComSequence
             ' Each month goes in its own request. The first non-Ack stops the method with False,
             ' and months already sent stay written on the device.
             For YearCount As Integer = startYear To endYear
-                For MonthCount As Integer = startMonth To endMonth
+                For MonthCount As Integer = If(YearCount = startYear, startMonth, 1) To If(YearCount = endYear, endMonth, 12)
                     ' The monthly setting becomes an XML fragment that is inserted unchanged after
                     ' the Month element.
                     Message = DRADEVIO.bt.psa.v4.Utility.CMessageUtility.GetWorkingDaySettingListMessage( _

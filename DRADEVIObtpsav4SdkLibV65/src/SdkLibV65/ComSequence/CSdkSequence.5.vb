@@ -44,7 +44,7 @@ Namespace SdkLibV65.ComSequence
             Dim targetYear As Integer
             Dim targetMonth As Integer
             For targetYear = startYear To lastYear
-                For targetMonth = startMonth To lastMonth
+                For targetMonth = If(targetYear = startYear, startMonth, 1) To If(targetYear = lastYear, lastMonth, 12)
                     ' The month data is taken from DeviceData, not DeviceDataB02.
                     workingDayMsg = GetWorkingDaySettingListMessage(m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.WorkingDaySetting.WorkingDaySettingList.GetMonthlySetting(targetYear, targetMonth), m_MessageNamespace)
                     ' One request per month, each carrying its own Year and Month elements.
