@@ -622,7 +622,7 @@ Namespace SdkLibV521.ComSequence
             ' the prefix reaches 20 bytes before the characters run out.
             Do While (System.Text.Encoding.GetEncoding("SHIFT-JIS").GetByteCount(userName)) < 20
                 beforUserName = userName
-                userName = String.Format(userName + "{0}", BoxNameToUserName.Substring(point, 1))
+                userName = userName + BoxNameToUserName.Substring(point, 1)
                 ' This keeps a double-byte character from being split across the limit. Example:
                 ' 19 single-byte characters followed by a double-byte one give 21 bytes, so the
                 ' 19-character prefix is returned.

@@ -552,8 +552,8 @@ Partial Public MustInherit Class CSdkSequence
         While (System.Text.Encoding.GetEncoding("SHIFT-JIS").GetByteCount(curBUN) _
                < 20)
             prevBUN = curBUN
-            curBUN = String.Format(curBUN + "{0}", _
-             BoxNameToUserName.Substring(loop_cnt, 1))
+            curBUN = curBUN + _
+             BoxNameToUserName.Substring(loop_cnt, 1)
             ' If the next character would push the prefix past 20 bytes, the prefix before it is
             ' returned. For example, 19 one-byte characters followed by a two-byte character give
             ' 19 + 2 = 21, so the 19-character prefix comes back and the result is 19 bytes rather

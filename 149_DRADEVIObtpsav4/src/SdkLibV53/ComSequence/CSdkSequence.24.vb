@@ -686,7 +686,7 @@ Namespace SdkLibV53.ComSequence
                     ' is known to exceed 20 bytes, the loop ends before it runs out of characters.
                     While System.Text.Encoding.GetEncoding("SHIFT-JIS").GetByteCount(afterUserName) < 20
                         beforeUserName = afterUserName
-                        afterUserName = String.Format(afterUserName & "{0}", BoxNameToUserName.Substring(count, 1))
+                        afterUserName = afterUserName & BoxNameToUserName.Substring(count, 1)
 
                         ' A two-byte character that would pass 20 bytes is dropped rather than
                         ' split. Example: nineteen one-byte characters followed by a full-width

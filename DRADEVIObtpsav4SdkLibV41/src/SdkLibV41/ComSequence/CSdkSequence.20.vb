@@ -86,7 +86,7 @@ Partial Public MustInherit Class CSdkSequence
             ' Index passes the end of the string.
             While (System.Text.Encoding.GetEncoding("SHIFT-JIS").GetByteCount(OutputUSERNAME) < 20) 'byte数で比較
                 prevUSERNAME = OutputUSERNAME
-                OutputUSERNAME = String.Format(OutputUSERNAME + "{0}", BoxNameToUserName.Substring(Index, 1))
+                OutputUSERNAME = OutputUSERNAME + BoxNameToUserName.Substring(Index, 1)
                 'ボックス名が20bytesを超えた場合、20bytesを超える前のボックス名をUSERNAMEとして返す
                 If System.Text.Encoding.GetEncoding("SHIFT-JIS").GetByteCount(OutputUSERNAME) > 20 Then
                     Return prevUSERNAME

@@ -185,7 +185,7 @@ Partial Public MustInherit Class CSdkSequence
         ' exceed 20 bytes, so the prefix reaches 20 bytes first.
         While Encoding.GetEncoding("SHIFT-JIS").GetByteCount(currentValue) < 20
             beforeValue = currentValue
-            currentValue = String.Format(currentValue + "{0}", BoxNameToUserName.Substring(i, 1))
+            currentValue = currentValue + BoxNameToUserName.Substring(i, 1)
             ' If the last character pushes the prefix past 20 bytes, the prefix before it is
             ' returned, so a 2-byte character is never split. Example: "A" plus ten full-width
             ' characters is 21 bytes; after "A" and nine of them the prefix is 19 bytes, the tenth

@@ -165,7 +165,7 @@ Partial Public MustInherit Class CSdkSequence
         ' exactly 20 bytes and returns them.
         Do While System.Text.Encoding.GetEncoding("SHIFT-JIS").GetByteCount(strBoxNameToUserName2) < 20
             strReturnBoxNameToUserName = strBoxNameToUserName2
-            strBoxNameToUserName2 = String.Format(strBoxNameToUserName2 & "{0}", BoxNameToUserName.Substring(i, 1))
+            strBoxNameToUserName2 = strBoxNameToUserName2 & BoxNameToUserName.Substring(i, 1)
             ' When a double-byte character would take the count from 19 to 21, the 19-byte prefix
             ' built before it is returned instead.
             If System.Text.Encoding.GetEncoding("SHIFT-JIS").GetByteCount(strBoxNameToUserName2) > 20 Then

@@ -711,7 +711,7 @@ Namespace SdkLibV67.ComSequence
             ' whole name is over 20 bytes, so some prefix reaches 20 bytes first.
             While System.Text.Encoding.GetEncoding("SHIFT-JIS").GetByteCount(sbClipperZenkaku) < 20
                 OldReturnBoxName = sbClipperZenkaku
-                sbClipperZenkaku = String.Format(sbClipperZenkaku & "{0}", BoxNameToUserName.Substring(num, 1))
+                sbClipperZenkaku = sbClipperZenkaku & BoxNameToUserName.Substring(num, 1)
                 '' 文字列を入れれば、文字コードのサイズが20byteを超える場合がある
                 If System.Text.Encoding.GetEncoding("SHIFT-JIS").GetByteCount(sbClipperZenkaku) > 20 Then
                     ' A double-byte character that would carry the count from 19 to 21 is dropped
