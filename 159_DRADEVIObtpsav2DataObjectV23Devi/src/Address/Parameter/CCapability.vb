@@ -120,12 +120,15 @@ Namespace Address.Parameter
     #End Region
 
         ''' <summary>
-        ''' Flag view of IfaxCapability, excluded from XML. Reading needs text VB can convert to
-        ''' Boolean.
+        ''' Flag view of IfaxCapability, excluded from XML. Empty text reads as False; other text
+        ''' must be convertible by VB to Boolean.
         ''' </summary>
         <XmlIgnore()> _
         Public Property IsIfaxCapability() As Boolean
             Get
+                If myIfaxCapability = "" Then
+                    Return False
+                End If
                 Return myIfaxCapability
             End Get
             Set(ByVal Value As Boolean)
