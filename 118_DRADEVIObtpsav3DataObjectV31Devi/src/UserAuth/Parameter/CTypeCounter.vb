@@ -37,7 +37,7 @@ Namespace UserAuth.Parameter
         ''' one counter list, and the list it sits in gives it its meaning.
         ''' </summary>
         Public Const COPY_COUNTER_TYPE_Bw As String = "Bw"
-        Public Const COPY_COUNTER_TYPE_BwLarge As String = "BwLarge "
+        Public Const COPY_COUNTER_TYPE_BwLarge As String = "BwLarge"
         Public Const COPY_COUNTER_TYPE_FullColor As String = "FullColor"
         Public Const COPY_COUNTER_TYPE_FullColorLarge As String = "FullColorLarge"
         Public Const COPY_COUNTER_TYPE_MonoColor As String = "MonoColor"
