@@ -190,6 +190,7 @@ Namespace UserAuth.Parameter
             Me.myTrackType = ""                     'トラック種別:"Private"以外はダメ
             Me.myTrackName = ""                     'トラック名
             Me.myTrackInfo = ""                     'トラック情報
+            Me.myEnableTrackPassword = "True"
             Me.myTrackPassword = ""                 'トラックパスワード
             ' Sub-objects are reset in place rather than replaced, so a reference taken earlier
             ' from TotalPrint, BwPrint, ColorPrint or ColorSend also sees the defaults.
