@@ -143,7 +143,7 @@ Public Class CBackupDeviceManagementInfoCollection
 
         Dim newColl As New CBackupDeviceManagementInfoCollection
         For i As Integer = 0 To Me.Count - 1
-            newColl.Add(Me.Item(i))
+            newColl.Insert(newColl.Count, Me.Item(i).Copy)
         Next
 
         Copy = newColl

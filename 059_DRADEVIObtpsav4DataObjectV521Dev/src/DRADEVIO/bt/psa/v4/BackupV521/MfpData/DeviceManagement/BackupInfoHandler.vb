@@ -396,7 +396,7 @@ Public Class CBackupDeviceManagementInfoCollection
     Dim objInfo As New CBackupDeviceManagementInfoCollection
     Dim idx As Integer
     For idx = 0 To Me.Count - 1
-      objInfo.Add(Me(idx))
+      objInfo.Insert(objInfo.Count, Me(idx).Copy)
     Next
     Return objInfo
   End Function

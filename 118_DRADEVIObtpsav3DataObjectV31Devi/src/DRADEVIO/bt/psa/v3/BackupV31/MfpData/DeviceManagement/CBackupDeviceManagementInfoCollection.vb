@@ -70,7 +70,7 @@ Public Class CBackupDeviceManagementInfoCollection
     Public Function Copy() As CBackupDeviceManagementInfoCollection
         Dim target As New CBackupDeviceManagementInfoCollection
         For i As Integer = 0 To Me.Count - 1
-            target.Add(Me(i))
+            target.Insert(target.Count, Me(i).Copy)
         Next
         Return target
     End Function

@@ -68,14 +68,13 @@ Namespace Global.DRADEVIO.bt.psa.v3.BackupV30.MfpData.DeviceManagement
         End Function
 
         ''' <summary>
-        ''' Every entry passes through Add, so keys in the result are renumbered 0 to Count-1 in
-        ''' list order.
+        ''' Every entry is copied with its key, so this collection and its keys are left unchanged.
         ''' </summary>
         Public Function Copy() As CBackupDeviceManagementInfoCollection
             Dim _newCollection As New CBackupDeviceManagementInfoCollection
 
             For i As Integer = 0 To Me.Count - 1
-                _newCollection.Add(Me.Item(i))
+                _newCollection.Insert(_newCollection.Count, Me.Item(i).Copy)
             Next
 
             Return _newCollection

@@ -81,7 +81,7 @@ Namespace Global.DRADEVIO.bt.psa.v2.BackupV23.MfpData.DeviceManagement
 		Public Function Copy() As CBackupDeviceManagementInfoCollection
 			Dim objInfo As New CBackupDeviceManagementInfoCollection
 			For ii As Integer = 0 To Count - 1
-				objInfo.Add(Me(ii))
+				objInfo.Insert(objInfo.Count, Me(ii).Copy)
 			Next
 			Return objInfo
 		End Function
