@@ -477,7 +477,7 @@ Namespace Global.DRADEVIO.bt.psa.v3.BackupV31.MfpData.DeviceManagement
                 ' index.
                 .KeyIndex = Me.KeyIndex
                 .ModelName = Me.ModelName
-                .HostAddress = Me.HostAddress
+                .HostAddress = Me.myHostAddress
                 .GroupName = Me.GroupName
                 .RegisterName = Me.RegisterName
                 .MacAddress = Me.MacAddress
