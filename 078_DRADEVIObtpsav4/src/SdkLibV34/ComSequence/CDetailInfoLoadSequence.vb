@@ -272,64 +272,7 @@ Namespace SdkLibV34.ComSequence
 
                 'config
 
-                If m_ConfirmSsl Then
-                    If m_DeviceManagementInfo.OpenApiInfo.SSLOn = True Then
-                        'SSLのウォーニング表示
-                        frmSSLWarning = New Gui.FSSLWarning
-                        myDialogResult = DialogResult.None
-                        Call progressSuspend()
-                        frmSSLWarning.DeviceName = m_DeviceManagementInfo.RegisterName
-                        frmSSLWarning.DeviceIPAddress = m_DeviceManagementInfo.HostAddress
-                        frmSSLWarning.ModelName = m_DeviceManagementInfo.ModelName
-                        frmSSLWarning.GroupName = m_DeviceManagementInfo.GroupName
-
-                        ' The certificate is stored in the device data before the dialog opens.
-                        ' This way the cache keeps it, and the dialog shows the same values.
-                        m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Issuer = m_Req.Certificate.Issuer
-                        m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Subject = m_Req.Certificate.Subject
-                        m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Validity.notBefore = m_Req.Certificate.GetEffectiveDateString
-                        m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Validity.notAfter = m_Req.Certificate.GetExpirationDateString
-
-                        frmSSLWarning.Issuer = m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Issuer
-                        frmSSLWarning.Subject = m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Subject
-                        frmSSLWarning.Term = m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Validity.GetTerm()
-
-                        Call m_ParentForm.Invoke(New showMessageDelegate(AddressOf showSSLFrmMessage))
-
-                        ' Only Yes continues. Any other answer cancels the sequence.
-                        If myDialogResult = DialogResult.Yes Then
-                            '接続できたことなので、以降の操作に置いてSSLチェックを行わない
-                            m_DeviceManagementInfo.OpenApiInfo.ConfirmedSsl = True
-                        Else
-                            Call progressResume()
-                            Me.LastError = ESDKLIBERROR.USER_CANCEL
-                            frmSSLWarning.Dispose()
-                            Return False
-                        End If
-                        frmSSLWarning.Dispose()
-                        frmSSLWarning = Nothing
-                        Call progressResume()
-                    ElseIf m_ConfirmSsl AndAlso m_DeviceManagementInfo.OpenApiInfo.SSLOn = False Then
-                        Call progressSuspend()
-                        frmSSLNone_Warning = New Gui.FSSLNone
-                        myDialogResult = DialogResult.None
-                        frmSSLNone_Warning.RegisterName = m_DeviceManagementInfo.RegisterName
-                        frmSSLNone_Warning.IpAddress = m_DeviceManagementInfo.HostAddress
-                        frmSSLNone_Warning.GroupName = m_DeviceManagementInfo.GroupName
-                        frmSSLNone_Warning.ModelName = m_DeviceManagementInfo.ModelName
-
-                        Call m_ParentForm.Invoke(New showMessageDelegate(AddressOf ShowSSLNone_WarningMessage))
-                        frmSSLNone_Warning.Dispose()
-
-                        ' Without SSL, the user must answer OK to go on.
-                        If myDialogResult <> System.Windows.Forms.DialogResult.OK Then
-                            Call progressResume()
-                            Me.LastError = ESDKLIBERROR.USER_CANCEL
-                            Return False
-                        End If
-                        Call progressResume()
-                    End If
-                End If
+                If Not confirmSsl() Then Return False
 
                 ' There are at most two login attempts. The password dialog appears only between
                 ' them, and a second failure returns LOGIN.
@@ -617,6 +560,73 @@ Namespace SdkLibV34.ComSequence
 #End Region
         Private frmSSLNone_Warning As Gui.FSSLNone
         ''' <summary>
+        ''' The SSL warning (with the device's certificate) or, without SSL, the no-SSL warning that
+        ''' LoadDeviceInfo and ConfirmAdmin show before the login when m_ConfirmSsl is set. False,
+        ''' with USER_CANCEL, when the user does not go on.
+        ''' </summary>
+        Private Function confirmSsl() As Boolean
+            If m_ConfirmSsl Then
+                If m_DeviceManagementInfo.OpenApiInfo.SSLOn = True Then
+                    'SSLのウォーニング表示
+                    frmSSLWarning = New Gui.FSSLWarning
+                    myDialogResult = DialogResult.None
+                    Call progressSuspend()
+                    frmSSLWarning.DeviceName = m_DeviceManagementInfo.RegisterName
+                    frmSSLWarning.DeviceIPAddress = m_DeviceManagementInfo.HostAddress
+                    frmSSLWarning.ModelName = m_DeviceManagementInfo.ModelName
+                    frmSSLWarning.GroupName = m_DeviceManagementInfo.GroupName
+
+                    ' The certificate is stored in the device data before the dialog opens.
+                    ' This way the cache keeps it, and the dialog shows the same values.
+                    m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Issuer = m_Req.Certificate.Issuer
+                    m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Subject = m_Req.Certificate.Subject
+                    m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Validity.notBefore = m_Req.Certificate.GetEffectiveDateString
+                    m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Validity.notAfter = m_Req.Certificate.GetExpirationDateString
+
+                    frmSSLWarning.Issuer = m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Issuer
+                    frmSSLWarning.Subject = m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Subject
+                    frmSSLWarning.Term = m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Validity.GetTerm()
+
+                    Call m_ParentForm.Invoke(New showMessageDelegate(AddressOf showSSLFrmMessage))
+
+                    ' Only Yes continues. Any other answer cancels the sequence.
+                    If myDialogResult = DialogResult.Yes Then
+                        '接続できたことなので、以降の操作に置いてSSLチェックを行わない
+                        m_DeviceManagementInfo.OpenApiInfo.ConfirmedSsl = True
+                    Else
+                        Call progressResume()
+                        Me.LastError = ESDKLIBERROR.USER_CANCEL
+                        frmSSLWarning.Dispose()
+                        Return False
+                    End If
+                    frmSSLWarning.Dispose()
+                    frmSSLWarning = Nothing
+                    Call progressResume()
+                ElseIf m_ConfirmSsl AndAlso m_DeviceManagementInfo.OpenApiInfo.SSLOn = False Then
+                    Call progressSuspend()
+                    frmSSLNone_Warning = New Gui.FSSLNone
+                    myDialogResult = DialogResult.None
+                    frmSSLNone_Warning.RegisterName = m_DeviceManagementInfo.RegisterName
+                    frmSSLNone_Warning.IpAddress = m_DeviceManagementInfo.HostAddress
+                    frmSSLNone_Warning.GroupName = m_DeviceManagementInfo.GroupName
+                    frmSSLNone_Warning.ModelName = m_DeviceManagementInfo.ModelName
+
+                    Call m_ParentForm.Invoke(New showMessageDelegate(AddressOf ShowSSLNone_WarningMessage))
+                    frmSSLNone_Warning.Dispose()
+
+                    ' Without SSL, the user must answer OK to go on.
+                    If myDialogResult <> System.Windows.Forms.DialogResult.OK Then
+                        Call progressResume()
+                        Me.LastError = ESDKLIBERROR.USER_CANCEL
+                        Return False
+                    End If
+                    Call progressResume()
+                End If
+            End If
+            Return True
+        End Function
+
+        ''' <summary>
         ''' パスワード認証
         ''' </summary>
         ''' <returns></returns>
@@ -660,51 +670,7 @@ Namespace SdkLibV34.ComSequence
 
                 'config
 
-                If m_ConfirmSsl Then
-                    If m_DeviceManagementInfo.OpenApiInfo.SSLOn = True Then
-                        'SSLのウォーニング表示
-                        frmSSLWarning = New Gui.FSSLWarning
-                        myDialogResult = DialogResult.None
-                        Call progressSuspend()
-                        frmSSLWarning.DeviceName = m_DeviceManagementInfo.RegisterName
-                        frmSSLWarning.DeviceIPAddress = m_DeviceManagementInfo.HostAddress
-                        frmSSLWarning.ModelName = m_DeviceManagementInfo.ModelName
-                        frmSSLWarning.GroupName = m_DeviceManagementInfo.GroupName
-                        m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Issuer = m_Req.Certificate.Issuer
-                        m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Subject = m_Req.Certificate.Subject
-                        m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Validity.notBefore = m_Req.Certificate.GetEffectiveDateString
-                        m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Validity.notAfter = m_Req.Certificate.GetExpirationDateString
-                        frmSSLWarning.Issuer = m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Issuer
-                        frmSSLWarning.Subject = m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Subject
-                        frmSSLWarning.Term = m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Validity.GetTerm()
-                        Call m_ParentForm.Invoke(New showMessageDelegate(AddressOf showSSLFrmMessage))
-                        frmSSLWarning.Dispose()
-                        frmSSLWarning = Nothing
-                        Call progressResume()
-                        If myDialogResult = DialogResult.Yes Then
-                            '接続できたことなので、以降の操作に置いてSSLチェックを行わない
-                            m_DeviceManagementInfo.OpenApiInfo.ConfirmedSsl = True
-                        Else
-                            Me.LastError = ESDKLIBERROR.USER_CANCEL
-                            Return False
-                        End If
-                    Else
-                        Call progressSuspend()
-                        frmSSLNone_Warning = New Gui.FSSLNone
-                        myDialogResult = DialogResult.None
-                        frmSSLNone_Warning.RegisterName = m_DeviceManagementInfo.RegisterName
-                        frmSSLNone_Warning.IpAddress = m_DeviceManagementInfo.HostAddress
-                        frmSSLNone_Warning.GroupName = m_DeviceManagementInfo.GroupName
-                        frmSSLNone_Warning.ModelName = m_DeviceManagementInfo.ModelName
-                        Call m_ParentForm.Invoke(New showMessageDelegate(AddressOf ShowSSLNone_WarningMessage))
-                        frmSSLNone_Warning.Dispose()
-                        Call progressResume()
-                        If myDialogResult <> System.Windows.Forms.DialogResult.OK Then
-                            Me.LastError = ESDKLIBERROR.USER_CANCEL
-                            Return False
-                        End If
-                    End If
-                End If
+                If Not confirmSsl() Then Return False
 
                 For i As Integer = 0 To 1
                     If Login() Then
