@@ -35,10 +35,11 @@ Namespace SdkLibV34.PublicInterface
     ''' error properties.
     ''' </summary>
     Public Sub Execute()
-      Dim fcp As New Gui.FCommonProgress
-      fcp.ComExecutable = m_ComExecutable
-      System.Windows.Forms.Application.DoEvents()
-      fcp.ShowDialog(m_ParentForm)
+      Using fcp As New Gui.FCommonProgress
+        fcp.ComExecutable = m_ComExecutable
+        System.Windows.Forms.Application.DoEvents()
+        fcp.ShowDialog(m_ParentForm)
+      End Using
     End Sub
 
     Public ReadOnly Property DeviceManagementInfo() As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
