@@ -127,7 +127,19 @@ Public Class CUser
         v3_source = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CUser.CreateCollection(DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.CreateCollection(sourceList))
 
         'V3->V4変換
-        Return DRADEVIO.bt.psa.v4.DataConvertV62.UnityToUnity.V30toV50.UserAuth.CUser.CreateCollection(v3_source, oAppOption)
+        Dim v4_list As DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.CUserInfoCollection
+        v4_list = DRADEVIO.bt.psa.v4.DataConvertV62.UnityToUnity.V30toV50.UserAuth.CUser.CreateCollection(v3_source, oAppOption)
+
+        For i As Integer = 0 To sourceList.Count - 1
+            v4_list.Item(i).AuthUserSetting.FunctionLimit.IsEnableAddressManualInput = sourceList.Item(i).AuthUserSetting.FunctionLimit.IsEnableOther
+            v4_list.Item(i).AuthUserSetting.FunctionLimit.IsEnableScanToUsb = sourceList.Item(i).AuthUserSetting.FunctionLimit.IsEnableOther
+            v4_list.Item(i).AuthUserSetting.FunctionLimit.IsEnableMobilePrint = sourceList.Item(i).AuthUserSetting.FunctionLimit.IsEnableOther
+            v4_list.Item(i).AuthUserSetting.FunctionLimit.IsEnableWebBrowser = sourceList.Item(i).AuthUserSetting.FunctionLimit.IsEnableOther
+            v4_list.Item(i).AuthUserSetting.FunctionLimit.IsEnableUsbRead = sourceList.Item(i).AuthUserSetting.FunctionLimit.IsEnableOther
+            v4_list.Item(i).AuthUserSetting.FunctionLimit.IsEnableAuthDevice = sourceList.Item(i).AuthUserSetting.FunctionLimit.IsEnableOther
+        Next
+
+        Return v4_list
     End Function
 
     ''' <summary>
@@ -166,8 +178,8 @@ Public Class CUser
         ' The old format has one "other functions" permission, and each of these six newer
         ' per-function permissions takes that single value. The value is read from the V20 source,
         ' not from the intermediate objects. For example, IsEnableOther = False leaves all six
-        ' disabled. Only ConvertItem and ConvertAuthUserSetting in this class apply this mapping;
-        ' the collection methods here do not add it themselves.
+        ' disabled. ConvertItem, ConvertAuthUserSetting and CreateCollection in this class apply
+        ' this mapping; MoveCollection does not add it itself.
         v4_source.AuthUserSetting.FunctionLimit.IsEnableAddressManualInput = source.AuthUserSetting.FunctionLimit.IsEnableOther
         v4_source.AuthUserSetting.FunctionLimit.IsEnableScanToUsb = source.AuthUserSetting.FunctionLimit.IsEnableOther
         v4_source.AuthUserSetting.FunctionLimit.IsEnableMobilePrint = source.AuthUserSetting.FunctionLimit.IsEnableOther
