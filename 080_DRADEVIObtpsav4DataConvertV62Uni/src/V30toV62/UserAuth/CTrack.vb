@@ -45,6 +45,7 @@ Namespace V30toV62.UserAuth
 						for each sourceItem as DataObjectV30.Device.UserAuth.CTrackInfo in sourceList
 							select case sourceItem.EditFlag
 								case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+									if ( intNext >= intCount ) then exit for
 									ConvertItem(sourceItem, .Item(intNewIndexes(intNext)))
 									intNext += 1
 								' Source items with any other flag are skipped and use up no
