@@ -46,10 +46,10 @@ Public Class CTrack
         With destList
             ' 編集菜のみ対象にする
             cnt = 0
-            ' The scan runs only when intStartIndex is below Count - 1. With 5 entries and start
-            ' 2, entries 2 to 4 are scanned. With start 4 or more nothing is scanned and 0 is
+            ' The scan runs only when intStartIndex is below Count. With 5 entries and start
+            ' 2, entries 2 to 4 are scanned. With start 5 or more nothing is scanned and 0 is
             ' returned.
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex < .Count Then
                 For i = intStartIndex To .Count - 1
                     If .Item(i).EditFlag = v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended Or _
                         .Item(i).EditFlag = v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified Then
