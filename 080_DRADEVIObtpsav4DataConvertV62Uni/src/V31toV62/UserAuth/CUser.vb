@@ -58,15 +58,15 @@ Namespace V31toV62.UserAuth
             Dim intMatchCounter As Integer
             Dim intAddIndex() As Integer = Nothing
 
-            ' The scan below runs only when intStartIndex is less than Count - 1. With 5 items,
-            ' start indexes 0 to 3 are scanned, while 4 or more leave the result at 0.
+            ' The scan below runs only when intStartIndex is less than Count. With 5 items,
+            ' start indexes 0 to 4 are scanned, while 5 or more leave the result at 0.
             intAddCounter = 0
             intMatchCounter = 0
 
             '追加項目の配列要素を格納
             With destList
                 '変換先コレクションの移行開始位置が配列数より小さい場合
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
 
                     'Listの開始位置から終了位置まで繰り返す
                     For intLoopCount = intStartIndex To .Count - 1
