@@ -29,8 +29,8 @@ Public Class CTrack
 		Dim intSourceLoopCounter As Integer = 0
 
 		With destList
-			' Nothing is written unless the start index lies before the last destination entry.
-			If intStartIndex < .Count - 1 Then
+			' Nothing is written unless the start index lies within the destination list.
+			If intStartIndex < .Count Then
 				For intDestLoopCounter = intStartIndex To .Count - 1
 					' Only Delete or Create entries from the start index onward are collected as
 					' slots to overwrite, in list order.
@@ -51,6 +51,7 @@ Public Class CTrack
 							Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
 							DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted, _
 							DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+								If intSourceLoopCounter >= intTargetCount Then Exit For
 								ConvertItem(sourceItem, destList.Item(aryTargetIndexForDest(intSourceLoopCounter)), IsMonochrome)
 								intSourceLoopCounter += 1
 							Case Else
