@@ -44,9 +44,9 @@ Public Class CTrack
 
         Dim sourceItem As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CTrackInfo
         With destList
-            ' Nothing is written, and 0 is returned, unless intStartIndex is below the last index
-            ' of destList.
-            If intStartIndex < (.Count - 1) Then
+            ' Nothing is written, and 0 is returned, unless intStartIndex is at or below the last
+            ' index of destList.
+            If intStartIndex <= (.Count - 1) Then
                 'カウント
                 For i = intStartIndex To (.Count - 1)
                     Select Case .Item(i).EditFlag
@@ -68,6 +68,7 @@ Public Class CTrack
                             Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, _
                             v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, _
                              v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                                If intCount >= intSize Then Exit For
                                 ConvertItem(sourceItem, destList.Item(intDestFrom(intCount)))
                                 intCount = intCount + 1
                         End Select
