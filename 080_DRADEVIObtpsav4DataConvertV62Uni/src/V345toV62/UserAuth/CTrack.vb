@@ -42,7 +42,7 @@ Public Class CTrack
         With destList
             ' With no NEW or EDIT destination slot from intStartIndex onward, the return value is
             ' 0 and nothing is converted.
-            If intStartIndex >= .Count - 1 Then
+            If intStartIndex >= .Count Then
                 Return intItemCount
             End If
 
