@@ -30,9 +30,8 @@ Namespace V401toV62.UserAuth
 			Dim flg() As Integer = Nothing
 			flgLen = 0
 			Dim j As Integer = 0
-			' Nothing is converted and 0 is returned unless intStartIndex is below destList.Count
-			' - 1.
-			If intStartIndex < destList.Count - 1 Then
+			' Nothing is converted and 0 is returned unless intStartIndex is below destList.Count.
+			If intStartIndex <= destList.Count - 1 Then
 				For i = intStartIndex To destList.Count - 1
 					Select Case destList.Item(i).EditFlag
 						Case V62Common.CEnumDefine.EEditFlag.Appended
