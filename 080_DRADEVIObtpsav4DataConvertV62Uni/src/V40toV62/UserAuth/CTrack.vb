@@ -58,6 +58,7 @@ Namespace V40toV62.UserAuth
                     For Each itemSource As DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CTrackInfo In sourceList
                         Select Case itemSource.EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                If intSourceCount >= intTargetCount Then Exit For
                                 ConvertItem(itemSource, destList(arySetCount(intSourceCount)))
                                 intSourceCount = intSourceCount + 1
 
