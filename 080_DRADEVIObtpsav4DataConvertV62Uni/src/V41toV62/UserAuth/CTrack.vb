@@ -73,6 +73,7 @@ Namespace V41toV62.UserAuth
                                      DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The slot entry is overwritten in place, so it keeps its
                                     ' position in destList.
+                                    If intDestIndex >= intDestCount Then Exit For
                                     ConvertItem(sourceItem, .Item(intDestIndexList(intDestIndex)))
                                     intDestIndex += 1
                             End Select
