@@ -23,9 +23,9 @@ Namespace V421toV62.UserAuth
             Dim k As Integer = 0
 
             With destList
-                ' Runs only when at least two items lie from intStartIndex onward. If
-                ' intStartIndex is the last index or beyond, nothing is written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Runs only when at least one item lies from intStartIndex onward. If
+                ' intStartIndex is beyond the last index, nothing is written and 0 is returned.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' Collects, in order, the indices of destination items flagged Update or
                         ' Delete. These are the only slots that receive source data.
@@ -46,6 +46,7 @@ Namespace V421toV62.UserAuth
                                 ' slots in order: the k-th such item goes to the k-th collected
                                 ' index. Other flags use no slot.
                                 Case V421.Device.Common.CEnumDefine.EEditFlag.Registered, V421.Device.Common.CEnumDefine.EEditFlag.Appended, V421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                    If k >= j Then Exit For
                                     ConvertItem(csrc, .Item(intIndex(k)), IsMonochrome)
                                     k += 1
                                 Case Else
