@@ -71,7 +71,7 @@ Namespace V42toV62.UserAuth
             intDataCount = 0
             indexes = Nothing
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
 
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
