@@ -67,7 +67,7 @@ Public Class CTrack
         Dim intItemLoopCtr As Integer = 0           '変換項目カウンタ
 
         '開始インデックスが変換先の件数を超えていない場合
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex < destList.Count Then
 
             '開始インデックスループ
             For intDestLoopCtr = intStartIndex To destList.Count - 1
@@ -104,6 +104,8 @@ Public Class CTrack
                         ' these flags overwrites the n-th changed destination item.
                         Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
 
+                            If intItemLoopCtr >= intChangedCount Then Exit For
+
                             'データ変換
                             ConvertItem(source, destList(intChangedIndex(intItemLoopCtr)), IsMonochrome)
 
@@ -120,7 +122,7 @@ Public Class CTrack
 
         ' Returns how many source items were written into the destination. Returns 0 when the
         ' start-index check fails or no entry is changed. For example, with Count = 5 and
-        ' intStartIndex = 4, the check 4 < 4 fails, so nothing is converted.
+        ' intStartIndex = 5, the check 5 < 5 fails, so nothing is converted.
         Return intItemLoopCtr
 
     End Function
