@@ -58,7 +58,7 @@ Namespace V52toV62.UserAuth
 
             With destList
                 ' 未使用(Internalのみ & Edit=1Set or New)の位置を探し、配列へ格納
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For Index = intStartIndex To .Count - 1
                         ' A slot is free only when its EditFlag is OnInternal or OnNew. Free
                         ' indexes are stored in ascending order, so sources fill the lowest free
@@ -84,6 +84,7 @@ Namespace V52toV62.UserAuth
                                  V52.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  V52.Device.Common.CEnumDefine.EEditFlag.Registered
 
+                                If intCurrentCount >= intEmptyCount Then Exit For
                                 ' コピー実行
                                 CUser.ConvertItem(sourceItem, .Item(aDestEmptyIndex(intCurrentCount)), oAppOption, IsMonochrome)
                                 ' The call above filled the slot's existing object in place rather
