@@ -43,9 +43,9 @@ Namespace V61toV62.UserAuth
             Dim iSourceUserInfo As CUserInfo
 
             With destList
-                ' destList is left as is and 0 is returned unless intStartIndex is below the last
+                ' destList is left as is and 0 is returned unless intStartIndex is at most the last
                 ' index of destList.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     For intTotalCount = intStartIndex To (.Count - 1)
                         ' Collects, in order, the destList positions from intStartIndex on whose
                         ' flag is Add or Modify. Example: start 1, Add at 2 and Modify at 4 gives
