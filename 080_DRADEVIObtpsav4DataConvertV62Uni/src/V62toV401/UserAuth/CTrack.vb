@@ -73,6 +73,7 @@ Public Class CTrack
                             '"なし"、"設定なし"、"更新（上書き）"である場合
 
                             'マージ処理を行う
+                            If i >= count Then Exit For
                             ConvertItem(sourceItem, destList(updateStack(i)))
 
                             i = i + 1
