@@ -22,7 +22,7 @@ Public Class CTransferByReflection
         '----------Get type of target out source
         inTarget = outTarget.GetType()
         ' Both arguments must be non-Nothing, because GetType on Nothing throws
-        ' NullReferenceException; this also holds for nested values passed in the recursive call.
+        ' NullReferenceException; a nested value that is Nothing on either side is skipped.
         inSourceType = inSource.GetType()
         '----------Get target properties
         targetProperties = inTarget.GetProperties()
@@ -50,9 +50,11 @@ Public Class CTransferByReflection
                             '----Read _objTargetValue vlue
                             _objTargetValue = targetProperty.GetValue(outTarget, Nothing)
                             ' Non-string target properties are never assigned. The existing target
-                            ' value is filled in place, so a value-type property gains nothing
-                            ' because GetValue returns a boxed copy.
-                            Transfer(_objSourceValue, _objTargetValue)
+                            ' value is filled in place when both values are present, so a value-type
+                            ' property gains nothing because GetValue returns a boxed copy.
+                            If _objSourceValue IsNot Nothing AndAlso _objTargetValue IsNot Nothing Then
+                                Transfer(_objSourceValue, _objTargetValue)
+                            End If
                         End If
                     End If
                 End If
