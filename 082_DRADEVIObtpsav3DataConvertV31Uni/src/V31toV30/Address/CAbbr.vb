@@ -65,6 +65,7 @@ Namespace V31toV30.Address
                         Select Case source.EditFlag()
                             Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
                                 If IsEnableSendMode(source) Then
+                                    If ret >= destIndex Then Exit For
                                     ConvertItem(source, destList(intIndex(ret)))
                                     ret += 1
                                 End If
