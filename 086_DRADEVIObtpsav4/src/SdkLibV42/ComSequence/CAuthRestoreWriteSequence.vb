@@ -242,13 +242,17 @@ Namespace SdkLibV42.ComSequence
 			End If
 			If Not GetDeviceInfo_SupportFunction() Then
 				Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+				Me.Logout()
+				Me.myLogger.LogFooter(DRADEVIO.bt.psa.v4.SdkLibV42.Logger.CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+				Me.myLogger.Close()
 				Return False
 			End If
 			Try
 
 				' Once inside this Try, every return passes through Finally, which releases the
-				' lock, logs out and closes the log. Failures in connect, login or
-				' support-function reads return before the Try and skip all of that.
+				' lock, logs out and closes the log. Failures in connect or login return
+				' before the Try and skip all of that; a failed support-function read logs
+				' out and closes the log itself.
 				If Not EnterDeviceLock() Then
 					Me.LastError = ESDKLIBERROR.DEVICE_LOCK
 					Return False
@@ -268,6 +272,7 @@ Namespace SdkLibV42.ComSequence
 					RaiseEvent PauseProgress(True)
 					omb.ShowError(m_Parent, "ERROR_LOG_FULL")
 					RaiseEvent PauseProgress(False)
+					Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
 					Return False
 				ElseIf eStatus = EAuditLogStatus.NearFull Then
 					Dim omb As CMessageBox = New CMessageBox
