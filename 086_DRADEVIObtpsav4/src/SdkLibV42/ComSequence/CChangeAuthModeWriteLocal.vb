@@ -56,6 +56,8 @@ Namespace SdkLibV42.ComSequence
 
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Return
             End If
 
             ' The copy is taken before the write, so a failed write leaves the result device
