@@ -44,6 +44,8 @@ Namespace SdkLibV42.ComSequence
             RaiseEvent NextProgress(10)
             If m_targetDevice Is Nothing Then
                 Me.m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Return
             End If
             ' The result starts as a copy taken before writing, so after a failure Device returns
             ' the data the caller passed in.
@@ -98,6 +100,9 @@ Namespace SdkLibV42.ComSequence
             RaiseEvent NextProgress(30)
             If Not Login() Then
                 LastError = CSdkSequence.ESDKLIBERROR.LOGIN
+                Logout()
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
             ' A wait of zero skips the pause. Otherwise Thread.Sleep waits the given milliseconds.
@@ -106,6 +111,9 @@ Namespace SdkLibV42.ComSequence
             End If
             If Not GetDeviceInfo_SupportFunction() Then
                 LastError = CSdkSequence.ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
 
@@ -179,6 +187,7 @@ Namespace SdkLibV42.ComSequence
                 _ret = CBackupDataFactory.SaveWithCryptoTo(_backupContainer, _backupFileName, m_CryptoKey)
                 If Not _ret Then
                     LastError = CSdkSequence.ESDKLIBERROR.SAVE_BACKUP_ERROR
+                    _backupFileName = ""
                     Return False
                 End If
 
