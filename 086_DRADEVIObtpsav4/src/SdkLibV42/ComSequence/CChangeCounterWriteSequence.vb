@@ -104,6 +104,9 @@ Namespace SdkLibV42.ComSequence
             'SupportFunction取得
             If Me.GetDeviceInfo_SupportFunction() = False Then
                 Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Me.Logout()
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
 
@@ -123,8 +126,10 @@ Namespace SdkLibV42.ComSequence
                 ' and answering No ends with USER_CANCEL.
                 If LogStatus = EAuditLogStatus.Full Then
                     Dim _message_Eror As New CMessageBox
-                    Me.progressResume()
+                    Me.progressSuspend()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    Me.progressResume()
+                    Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 ElseIf LogStatus = EAuditLogStatus.NearFull Then
                     Dim _message As New CMessageBox
@@ -314,6 +319,7 @@ Namespace SdkLibV42.ComSequence
 
                 ' シンプル認証の場合は、Trackモードをグループに変更しない
                 If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
+                    Me.updateBoxTrackID(Me.m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList, linkeHash)
                     _Result1 = Me.ChangeBoxTypeToGroup(Me.m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList)
                     If _Result1 = False Then
                         Me.LastError = ESDKLIBERROR.BOX_CHANGE_OWNER
@@ -371,7 +377,8 @@ Namespace SdkLibV42.ComSequence
                 Try
                     ' This block runs for every exit from the Try, including the early Return
                     ' False paths. The returns before the Try (connect, login, support function)
-                    ' skip it, so they release no lock and write no log footer.
+                    ' skip it, so they release no lock; the support function return logs out
+                    ' and closes the log itself.
                     If Me.LastError <> ESDKLIBERROR.NO_ERROR Then
                         ' A restore point is recorded only if the failure happened after the
                         ' backup path was set. Earlier failures, such as a conflict check, leave
@@ -774,6 +781,17 @@ Namespace SdkLibV42.ComSequence
                 ' their TrackID unchanged.
                 If _beforeID IsNot Nothing AndAlso _beforeID.Equals("") = False AndAlso oLinkHash.ContainsKey(_beforeID) Then
                     oUserInfoCollection(_index).AuthUserSetting.TrackID = Convert.ToString(oLinkHash(_beforeID))
+                End If
+            Next _index
+        End Sub
+
+        Private Sub updateBoxTrackID(ByVal oUserBoxList As CUserBoxList, ByVal oLinkHash As Hashtable)
+            Dim _index As Integer
+            Dim _beforeID As String
+            For _index = 0 To oUserBoxList.Count - 1
+                _beforeID = oUserBoxList(_index).TrackID
+                If _beforeID IsNot Nothing AndAlso _beforeID.Equals("") = False AndAlso oLinkHash.ContainsKey(_beforeID) Then
+                    oUserBoxList(_index).TrackID = Convert.ToString(oLinkHash(_beforeID))
                 End If
             Next _index
         End Sub
