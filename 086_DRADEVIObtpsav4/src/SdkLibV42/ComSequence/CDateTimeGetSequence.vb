@@ -53,12 +53,13 @@ Namespace SdkLibV42.ComSequence
             ' Queued window messages, including input handlers, run here before progress is
             ' reported.
             System.Windows.Forms.Application.DoEvents()
-            ' This step reports 100 percent at once, before the device object is replaced.
+            ' This step reports 100 percent at once, before the device object is checked.
             RaiseEvent NextProgress(100)
-            ' Execute replaces the inherited target device with a newly constructed CDevice. A
-            ' device set through the Device property before Execute is not what Device returns
-            ' afterwards.
-            m_targetDevice = New CDevice()
+            ' Execute keeps a target device set through the Device property. Only when none
+            ' was set does it construct a new CDevice.
+            If m_targetDevice Is Nothing Then
+                m_targetDevice = New CDevice()
+            End If
 
             ' TakEnd is raised on every normal return. If an earlier line throws, it is not
             ' raised.
@@ -84,7 +85,7 @@ Namespace SdkLibV42.ComSequence
         ''' <summary>Properties処理対象デバイス、設定済みであることが前提</summary>
         Public Property Device() As CDevice Implements IComExecutable.Device
             Set(ByVal value As CDevice)
-                ' This writes the inherited m_targetDevice, which Execute overwrites.
+                ' This writes the inherited m_targetDevice, which Execute keeps.
                 Me.m_targetDevice = value
             End Set
             Get
