@@ -225,7 +225,7 @@ Public Class CLocalFileConctol
         Dim targetDeviceData = _Device
 
         '一旦最新の情報に更新する１５０３対応
-        If _Device.DeviceDataB02 IsNot Nothing Then
+        If _Device.DeviceData IsNot Nothing Then
             '削除対象以外を完全削除
 
             'アドレス帳　ノード情報（40xx）
@@ -372,8 +372,10 @@ Public Class CLocalFileConctol
 
         ' Both backup slots are overwritten from DeviceData. This must stay after the loops so
         ' they take in the normalised flags and numbers.
-        _Device.DeviceDataB01 = _Device.DeviceData.Copy
-        _Device.DeviceDataB02 = _Device.DeviceData.Copy
+        If _Device.DeviceData IsNot Nothing Then
+            _Device.DeviceDataB01 = _Device.DeviceData.Copy
+            _Device.DeviceDataB02 = _Device.DeviceData.Copy
+        End If
 
         Dim device1Container = DRADEVIO.bt.psa.v4.BackupV42.CBackupDataFactory.CreateBackupContainer(CConvertUtil.ConvertDeviceManagementInfo(_DeviceManagementInfo), targetDeviceData)
         ' As in LoadLocalFile, no separator is inserted between folder and file name.
