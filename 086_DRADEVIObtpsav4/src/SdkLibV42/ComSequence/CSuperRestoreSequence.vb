@@ -216,7 +216,7 @@ Namespace SdkLibV42.ComSequence
                                            "<BoxID>{3}</BoxID>" & _
                                           "</BoxInfo>" & _
                                           "</AppReqChangeUserBoxOwner>", _
-                                          m_AuthKey, m_LockKey, bx.CreateInf.UserName, bx.BoxID)
+                                          m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(bx.CreateInf.UserName), bx.BoxID)
 
                         myLogger.XmlLog("SuperRestoreSequence_ChangeBoxTypeToPrivate_In", tmpReq)
                         tmpRes = m_Req.Request(tmpReqTyp, tmpReqUsrId, tmpReqTimeOut, tmpReq)
@@ -402,6 +402,7 @@ Namespace SdkLibV42.ComSequence
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
                         RaiseEvent TaskEnd()
+                        Return
                     Else
                         m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
                     End If
@@ -461,6 +462,7 @@ Namespace SdkLibV42.ComSequence
                 ' failure sets LOGIN.
                 If Not Login() Then
 
+                    m_Parent.Invoke(New showMessageDelegate(AddressOf disposeDialogs))
                     frmAdminPasswordInputView = New Gui.AdminPasswordInputView()
 
                     myDialogResult = DialogResult.None
@@ -471,6 +473,7 @@ Namespace SdkLibV42.ComSequence
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
                         RaiseEvent TaskEnd()
+                        Return
                     Else
                         m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
                     End If
@@ -479,6 +482,7 @@ Namespace SdkLibV42.ComSequence
                         LastError = ESDKLIBERROR.LOGIN
                         m_result = False
                         RaiseEvent TaskEnd()
+                        Return
                     End If
                 End If
 
@@ -491,6 +495,7 @@ Namespace SdkLibV42.ComSequence
                     LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     m_result = False
                     RaiseEvent TaskEnd()
+                    Return
                 End If
 
                 ' From here on the Finally block releases this lock. It also calls ExitDeviceLock
@@ -611,6 +616,7 @@ Namespace SdkLibV42.ComSequence
                     Catch e As Exception
                         'Nothing to do.
                     End Try
+                    m_Parent.Invoke(New showMessageDelegate(AddressOf disposeDialogs))
                 Catch e As Exception
                     'Nothing to do
                 Finally
@@ -713,6 +719,11 @@ Namespace SdkLibV42.ComSequence
 
         Private Sub ShowCommunicationSettingDialog()
             myDialogResult = frmCommunicationSetting.ShowDialog(m_Parent)
+        End Sub
+
+        Private Sub disposeDialogs()
+            If frmAdminPasswordInputView IsNot Nothing Then frmAdminPasswordInputView.Dispose()
+            If frmCommunicationSetting IsNot Nothing Then frmCommunicationSetting.Dispose()
         End Sub
 
     End Class
