@@ -52,13 +52,14 @@ Namespace SdkLibV42.PublicInterface
     ''' <summary>Execute処理</summary>
     ''' <remarks></remarks>
     Public Sub Execute()
-        Dim myComForm As FCommonProgress = New FCommonProgress
-        myComForm.ComExecutable = m_ComExecutable
-        ' Lets pending window messages run before the modal dialog opens.
-        Application.DoEvents()
-        ' With no owner argument, Windows Forms takes the currently active window as owner. The
-        ' call blocks until the dialog closes.
-        myComForm.ShowDialog()
+        Using myComForm As FCommonProgress = New FCommonProgress
+            myComForm.ComExecutable = m_ComExecutable
+            ' Lets pending window messages run before the modal dialog opens.
+            Application.DoEvents()
+            ' With no owner argument, Windows Forms takes the currently active window as owner. The
+            ' call blocks until the dialog closes.
+            myComForm.ShowDialog()
+        End Using
     End Sub
 
     Public ReadOnly Property DeviceManagementInfo() As CDeviceManagementInfo
