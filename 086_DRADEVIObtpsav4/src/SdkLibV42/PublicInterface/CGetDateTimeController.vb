@@ -67,12 +67,13 @@ Namespace SdkLibV42.PublicInterface
         ''' <remarks></remarks>
         Public Sub Execute()
 
-            Dim myComForm As FCommonProgress = New FCommonProgress
-            myComForm.ComExecutable = m_ComExecutable
-            Application.DoEvents()
-            ' A Nothing parent is passed through, and ShowDialog then uses the active window as
-            ' owner, the same as the parameterless call.
-            myComForm.ShowDialog(CType(m_ParentForm, IWin32Window))
+            Using myComForm As FCommonProgress = New FCommonProgress
+                myComForm.ComExecutable = m_ComExecutable
+                Application.DoEvents()
+                ' A Nothing parent is passed through, and ShowDialog then uses the active window as
+                ' owner, the same as the parameterless call.
+                myComForm.ShowDialog(CType(m_ParentForm, IWin32Window))
+            End Using
 
         End Sub
 
