@@ -70,11 +70,12 @@ Namespace SdkLibV42.PublicInterface
         ''' <remarks></remarks>
         Public Sub Execute()
 
-            Dim myComForm As FCommonProgress = New FCommonProgress
-            myComForm.ComExecutable = m_ComExecutable
-            Application.DoEvents()
-            ' A Nothing parent makes ShowDialog use the active window as owner.
-            myComForm.ShowDialog(CType(m_ParentForm, IWin32Window))
+            Using myComForm As FCommonProgress = New FCommonProgress
+                myComForm.ComExecutable = m_ComExecutable
+                Application.DoEvents()
+                ' A Nothing parent makes ShowDialog use the active window as owner.
+                myComForm.ShowDialog(CType(m_ParentForm, IWin32Window))
+            End Using
 
         End Sub
 
