@@ -14,7 +14,7 @@ Namespace V20toV30.Admin
 		Public Overloads Shared Function ConvertItem(ByVal source As DRADEVIO.bt.psa.v2.DataObject.Device.AdminSetting.Permanent.CWeeklyTimer, ByRef dest As DRADEVIO.bt.psa.v3.DataObjectV30.Device.AdminSetting.Permanent.CWeeklyTimer) As DRADEVIO.bt.psa.v3.DataObjectV30.Device.AdminSetting.Permanent.CWeeklyTimer
 			' Works in two steps. The v2 converter builds a new V23 object from the V20 setting.
 			' The V23-to-V30 converter then produces the V30 object that is returned.
-			Return DRADEVIO.bt.psa.v4.DataConvertV54.UnityToUnity.V23toV30.Admin.CWeeklyTimer.ConvertItem(DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V20toV23.Admin.CWeeklyTimer.ConvertItem(source, Nothing), Nothing)
+			Return DRADEVIO.bt.psa.v4.DataConvertV54.UnityToUnity.V23toV30.Admin.CWeeklyTimer.ConvertItem(DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V20toV23.Admin.CWeeklyTimer.ConvertItem(source, Nothing), dest)
 		End Function
 
 		''' <summary>
