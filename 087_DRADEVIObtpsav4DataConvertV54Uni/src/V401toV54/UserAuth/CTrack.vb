@@ -23,9 +23,9 @@ Namespace V401toV54.UserAuth
             Dim stcSource As DataObjectV401.Device.UserAuth.CTrackInfo
             Dim destWork As DataObjectV54.Device.UserAuth.CTrackInfoCollection = destList
 
-            ' Nothing is converted and 0 is returned unless intStartIndex is below the last index.
-            ' For example, with 5 entries a start index of 4 or more skips all work.
-            If intStartIndex < destWork.Count - 1 Then
+            ' Nothing is converted and 0 is returned unless intStartIndex is at or below the last index.
+            ' For example, with 5 entries a start index of 5 or more skips all work.
+            If intStartIndex <= destWork.Count - 1 Then
                 For n = intStartIndex To destWork.Count - 1
                     ' Records, in list order, the positions of entries flagged Add or Modify from
                     ' intStartIndex on. These are the only entries that get overwritten.
@@ -45,6 +45,7 @@ Namespace V401toV54.UserAuth
                             ' positions. Entries with any other flag are skipped and do not take
                             ' up a position.
                             Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If nRel >= nLoop Then Exit For
                                 ConvertItem(stcSource, destWork.Item(ary(nRel)))
                                 nRel = nRel + 1
                             Case Else
