@@ -23,9 +23,9 @@ Public Class CTrack
         Dim workDest As DataObjectV54.Device.UserAuth.CTrackInfo
 
         dest = destList
-        ' Scanning happens only when intStartIndex is below the last index. With Count 10, a start
-        ' of 8 scans slots 8 and 9, while a start of 9 or more moves nothing and returns 0.
-        If intStartIndex < (dest.Count - 1) Then
+        ' Scanning happens only when intStartIndex is at or below the last index. With Count 10, a
+        ' start of 9 scans slot 9, while a start of 10 or more moves nothing and returns 0.
+        If intStartIndex <= (dest.Count - 1) Then
             For intIndex = intStartIndex To dest.Count - 1
                 ' Only slots flagged ExistEdited or ExistSystem can receive data. All other slots
                 ' are skipped.
@@ -50,10 +50,9 @@ Public Class CTrack
                         ' Qualifying source records fill the collected slots in source order: the
                         ' first goes into the lowest eligible slot, and so on.
                         Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
-                            ' If more source records qualify than there are collected slots, this
-                            ' lookup runs past the end of the map table and throws
-                            ' IndexOutOfRangeException, so the caller must ensure enough eligible
-                            ' slots exist.
+                            ' When more source records qualify than there are collected slots, the
+                            ' move stops once the slots are used up.
+                            If intMoveCounter >= intArrayCounter Then Exit For
                             workDest = dest(intArrayMapTable(intMoveCounter))
                             ' The slot object is updated in place, so destList sees the change
                             ' without reassignment.
