@@ -35,9 +35,9 @@ Namespace V42toV54.UserAuth
             Dim index() As Integer = Nothing
             Dim indexCount As Integer = 0
             Dim destIndex As Integer = 0
-            ' Nothing is converted when intStartIndex is at or past destList.Count - 1. For
-            ' example, with 5 entries any start of 4 or more returns 0.
-            If intStartIndex >= destList.Count - 1 Then Return destIndex
+            ' Nothing is converted when intStartIndex is at or past destList.Count. For
+            ' example, with 5 entries any start of 5 or more returns 0.
+            If intStartIndex >= destList.Count Then Return destIndex
             For i = intStartIndex To destList.Count - 1
                 ' Collects, in ascending order, the indexes of destination entries flagged UPDATE
                 ' or ADD. Entries with any other flag are left untouched.
@@ -59,10 +59,10 @@ Namespace V42toV54.UserAuth
                 ' is written into the n-th collected destination entry.
                 Select Case item.EditFlag
                     Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
-                        ' Precondition: the number of such source users must not exceed
-                        ' indexCount, because destIndex indexes the index array directly.
+                        ' The move stops once all indexCount collected entries are used.
                         ' ConvertItem also replaces the entry's EditFlag with the mapped source
                         ' flag.
+                        If destIndex >= indexCount Then Exit For
                         ConvertItem(item, destList(index(destIndex)), oAppOption)
                         destIndex = destIndex + 1
                 End Select
