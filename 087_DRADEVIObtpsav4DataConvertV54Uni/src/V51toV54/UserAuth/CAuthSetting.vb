@@ -159,6 +159,8 @@ Namespace V51toV54.UserAuth
                                 .EnablePrint2 = "All"
                             ElseIf source.PublicUserSetting.BwPrint.IsPrint Then
                                 .EnablePrint2 = "BlackOnly"
+                            Else
+                                .EnablePrint2 = "Off"
                             End If
                         Else
                             .EnablePrint2 = "Off"
@@ -168,6 +170,8 @@ Namespace V51toV54.UserAuth
                                 .EnablePrintSend2 = "All"
                             ElseIf source.PublicUserSetting.BwPrint.IsPrint Then
                                 .EnablePrintSend2 = "BlackOnly"
+                            Else
+                                .EnablePrintSend2 = "Off"
                             End If
                         Else
                             .EnablePrintSend2 = "Off"
@@ -191,6 +195,8 @@ Namespace V51toV54.UserAuth
                                 .EnableCopy2 = "All"
                             ElseIf source.PublicUserSetting.BwPrint.IsPrint Then
                                 .EnableCopy2 = "BlackOnly"
+                            Else
+                                .EnableCopy2 = "Off"
                             End If
                         Else
                             .EnableCopy2 = "Off"
