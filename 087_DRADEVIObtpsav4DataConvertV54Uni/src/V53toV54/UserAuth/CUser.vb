@@ -48,9 +48,9 @@ Namespace V53toV54.UserAuth
             Dim iNewIndexCnt As Integer = 0
 
             With destList
-                ' The test is strict against Count - 1, so a start index on the last entry
-                ' converts nothing. For example, Count 5 with intStartIndex 4 returns 0.
-                If (intStartIndex < .Count - 1) Then
+                ' The test includes Count - 1, so a start index on the last entry still
+                ' considers that entry. For example, Count 5 with intStartIndex 4 checks entry 4.
+                If (intStartIndex <= .Count - 1) Then
                     ' destList の ユーザー情報から変換先となるデータを抽出する。
                     For i = intStartIndex To .Count - 1
                         ' Only destList entries flagged Add or Update are target slots; entries
@@ -74,11 +74,11 @@ Namespace V53toV54.UserAuth
                         For Each item As V53.Device.UserAuth.CUserInfo In sourceList
                             Select Case item.EditFlag
                                 ' Each source entry flagged Invalid, Add or Update fills the next
-                                ' free slot in order; other flags use no slot. The number of such
-                                ' entries must not exceed iIndexCnt, or intIndex is read past its
-                                ' end.
+                                ' free slot in order; other flags use no slot. The move stops once
+                                ' all iIndexCnt slots are used.
                                 Case V53.Device.Common.CEnumDefine.EEditFlag.Registered, V53.Device.Common.CEnumDefine.EEditFlag.Appended, V53.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' sourceList の ユーザー情報の編集フラグが「1：有効(システムID指定あり)」「2：有効(システムID指定なし)」「3：更新」のレコードをセットする。
+                                    If iNewIndexCnt >= iIndexCnt Then Exit For
                                     ConvertItem(item, .Item(intIndex(iNewIndexCnt)), oAppOption, IsMonochrome)
                                     iNewIndexCnt += 1
                                 Case Else
