@@ -71,10 +71,10 @@ Namespace V54toV30
                 Return ret
 
             Catch ex As Exception
-
+                Throw
             End Try
 
-            ' Reached only after an exception, with ret holding whatever was converted before it.
+            ' Not reached: the try block either returns ret or the exception is rethrown.
             Return ret
         End Function
 
