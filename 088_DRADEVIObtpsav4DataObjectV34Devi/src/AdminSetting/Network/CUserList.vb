@@ -159,7 +159,7 @@ Public Class CUserList
                 End If
             Next
 
-            Return Nothing
+            Return -1
         End Function
 
         '''<summary>
