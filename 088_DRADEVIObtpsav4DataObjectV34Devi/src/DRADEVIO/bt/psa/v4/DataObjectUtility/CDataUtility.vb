@@ -37,9 +37,11 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectUtility
                     Return Convert.ToString(value)
                 End If
 
-                ' With no dot, index is -1 and nextPath is the whole path again. So a path ending
-                ' on a non-String property looks that same name up on the value and usually yields
-                ' "".
+                ' With no dot, index is -1 and the path ends on this property, so its value is
+                ' returned as a string.
+                If index = -1 Then
+                    Return Convert.ToString(value)
+                End If
                 Dim nextPath As String = path.Substring(index + 1)
                 Return GetValueByPath(value, nextPath)
 
