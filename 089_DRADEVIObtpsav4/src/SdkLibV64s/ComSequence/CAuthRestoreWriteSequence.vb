@@ -79,6 +79,8 @@ Namespace SdkLibV64s.ComSequence
             RaiseEvent NextProgress(CDbl(10))
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Exit Sub
             End If
 
             '1. 読み込んだファイルから、カウンターを削除
@@ -243,16 +245,20 @@ Namespace SdkLibV64s.ComSequence
 
             myLogger.LogHeader(Logger.CResourceUtility.GetResourceMessage("Common.Function.AuthRestore"))
 
-            ' Connect, login and support-function failures return before the Try. The Finally
-            ' block (lock release, logout, log footer) therefore does not run for them.
+            ' Connect, login and support-function failures return before the Try, so each writes
+            ' the error footer and closes the log itself; the last one also logs out.
             If Not Connect(m_DeviceManagementInfo) Then
                 LastError = ESDKLIBERROR.CONNECT
+                myLogger.LogFooter(Logger.CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
 
             RaiseEvent NextProgress(30)
             If Not Login() Then
                 LastError = ESDKLIBERROR.LOGIN
+                myLogger.LogFooter(Logger.CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
             ' AFTER_LOGIN_WAIT goes to Thread.Sleep, so it is in milliseconds; zero skips the
@@ -263,6 +269,9 @@ Namespace SdkLibV64s.ComSequence
 
             If Not GetDeviceInfo_SupportFunction() Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()
+                myLogger.LogFooter(Logger.CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
 
@@ -291,6 +300,7 @@ Namespace SdkLibV64s.ComSequence
                     RaiseEvent PauseProgress(True)
                     Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
                     RaiseEvent PauseProgress(False)
+                    LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 End If
 
