@@ -59,7 +59,7 @@ Public Class CVersionConvertUtility
                     target.SendConfiguration.AddressInfo.IfaxMode = tmpAbbr.SendConfiguration.AddressInfo.IfaxMode
 
                     ' For Ifax entries the snapshot must carry IfaxMode and FaxCommonMode; a
-                    ' missing one raises an exception, which the Catch absorbs, ending the update.
+                    ' missing one raises an exception, which ends the update and reaches the caller.
                     target.FaxConfiguration.IfaxMode = tmpAbbr.FaxConfiguration.IfaxMode.Copy
                     target.FaxConfiguration.FaxCommonMode = tmpAbbr.FaxConfiguration.FaxCommonMode.Copy
                 Case "Fax"
@@ -101,6 +101,7 @@ Public Class CVersionConvertUtility
 
 
         Catch ex As Exception
+            Throw
         Finally
         End Try
 
@@ -339,7 +340,7 @@ Public Class CVersionConvertUtility
 
                 ' A disabled or empty stamp is emptied, and Enable is set explicitly to "false".
                 ' The header/footer stamp uses "Off" instead.
-                If "".Equals(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false") Then
+                If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false") Then
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.Stamp)
                     target.PrintConfiguration.TextPrintInfo.Stamp.Enable = "false"
                 End If
@@ -434,7 +435,9 @@ Public Class CVersionConvertUtility
                         End If
                     ElseIf Not (item.PropertyType.IsValueType) Then
                         Dim value As Object = item.GetValue(target, Nothing)
-                        updateBooleanData(value)
+                        If Not value Is Nothing Then
+                            updateBooleanData(value)
+                        End If
                     End If
                 End If
             Next
