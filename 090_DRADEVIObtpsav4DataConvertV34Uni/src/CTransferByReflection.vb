@@ -13,8 +13,8 @@ Public Class CTransferByReflection
     ''' as the list to walk. Only properties that are both readable and writable on the target, and
     ''' that exist by the same name on the source, are handled. String properties are set from
     ''' Convert.ToString of the source value, so a source Nothing becomes an empty string. Other
-    ''' properties are never assigned. When both sides hold a non-Nothing object, the method
-    ''' recurses into that pair instead. outTarget is never reassigned.
+    ''' properties are never assigned, and indexed properties are skipped. When both sides hold a
+    ''' non-Nothing object, the method recurses into that pair instead. outTarget is never reassigned.
     ''' </summary>
     Public Shared Sub Transfer(ByVal inSource As Object, ByRef outTarget As Object)
 
@@ -47,7 +47,7 @@ Public Class CTransferByReflection
             '--> Loop throynght each property
             For Each Propiedad As System.Reflection.PropertyInfo In Properties
                 '--> Need to be Read AND write to handle
-                If Propiedad.CanRead AndAlso Propiedad.CanWrite Then
+                If Propiedad.CanRead AndAlso Propiedad.CanWrite AndAlso Propiedad.GetIndexParameters().Length = 0 Then
                     'Since Names Kept, same prperty to handle exist
                     PropertiesS = TypeS.GetProperty(Propiedad.Name)
                     '--> Do we have the prperty in SOURCE?
