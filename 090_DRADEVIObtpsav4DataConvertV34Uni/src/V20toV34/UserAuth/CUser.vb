@@ -12,7 +12,13 @@ Public Class CUser
     Public Shared Function CreateCollection(ByVal sourceList As DataObjectV20.Device.UserAuth.CUserInfoCollection) As DataObjectV34.Device.UserAuth.CUserInfoCollection
         Dim objDataTmp As DataObjectV30.Device.UserAuth.CUserInfoCollection = DataConvertV34.UnityToUnity.V23toV30.UserAuth.CUser.CreateCollection( _
                      DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.CreateCollection(sourceList))
-        Return DataConvertV34.UnityToUnity.V30toV34.UserAuth.CUser.CreateCollection(objDataTmp)
+        Dim objRet As DataObjectV34.Device.UserAuth.CUserInfoCollection = DataConvertV34.UnityToUnity.V30toV34.UserAuth.CUser.CreateCollection(objDataTmp)
+        'パラメータ補正
+        For i As Integer = 0 To sourceList.Count - 1
+            objRet(i).AuthUserSetting.FunctionLimit.IsEnableAddressManualInput = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+            objRet(i).AuthUserSetting.FunctionLimit.IsEnableScanToUsb = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+        Next
+        Return objRet
     End Function
     ''' <summary>
     ''' Only the final step fills destList, from index intStartIndex. The earlier steps run
