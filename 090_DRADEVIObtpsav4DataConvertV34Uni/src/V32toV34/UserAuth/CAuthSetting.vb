@@ -260,9 +260,7 @@ Namespace V32toV34.UserAuth
 			With objResult
 
 				.Index = objV30ActiveDirectoryDomainInfo.Index
-				' CBool throws for text that is neither a Boolean nor a numeric literal. The other
-				' conversions use CCommon.ChengeBoolean instead.
-				.IsEntryInfo = CBool(objV30ActiveDirectoryDomainInfo.Entry)
+				.IsEntryInfo = CCommon.ChengeBoolean(objV30ActiveDirectoryDomainInfo.Entry)
 				.ServerType = "ActiveDirectory"
 				.ServerName = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain
 				.ActiveDirectoryInfo.ActiveDirectoryDomain = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain
