@@ -33,9 +33,9 @@ Namespace V30toV53.UserAuth
 
             'インデックス取得
             With destList
-                ' Only runs when intStartIndex is before the last index; at the last index or
-                ' beyond, nothing is written and 0 is returned.
-                If (intStartIndex < .Count - 1) Then
+                ' Only runs when intStartIndex is at or before the last index; beyond it, nothing
+                ' is written and 0 is returned.
+                If (intStartIndex <= .Count - 1) Then
 
                     For j = intStartIndex To .Count - 1
                         ' Only items flagged OriginalNotInMachine or OriginalChanged are collected
@@ -56,8 +56,7 @@ Namespace V30toV53.UserAuth
 
                     If (intIndex > 0) Then
                         ' The n-th qualifying source item overwrites the n-th collected slot.
-                        ' There must be at least as many slots as qualifying source items, or
-                        ' intIndexList(i) goes out of range.
+                        ' The move stops once all collected slots are used.
                         For Each SubAuthItem As SrcAuth.CTrackInfo In sourceList
                             Select Case SubAuthItem.EditFlag
                                 Case SrcCommon.CEnumDefine.EEditFlag.Registered,
@@ -65,6 +64,7 @@ Namespace V30toV53.UserAuth
                                      SrcCommon.CEnumDefine.EEditFlag.Modified
                                     ' The destination item is updated in place, so the return
                                     ' value is not needed here.
+                                    If i >= intIndex Then Exit For
                                     CTrack.ConvertItem(SubAuthItem, .Item(intIndexList(i)))
                                     i = i + 1
                             End Select

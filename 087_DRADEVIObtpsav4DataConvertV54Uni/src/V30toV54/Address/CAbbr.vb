@@ -86,7 +86,7 @@ Namespace V30toV54.Address
                 '-----------------------------------------------------------------
                 ' Seek Start number ===> ReEditCount.
                 '-----------------------------------------------------------------
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intLoopCount = intStartIndex To .Count - 1
                         ' VB Select Case does not fall through. The empty DoEdit and DoAdd cases
                         ' just leave the Select and reach the recording code below, while every
@@ -123,10 +123,10 @@ Namespace V30toV54.Address
                             Select Case sourceItem.EditFlag
                                 Case Src.Device.Common.CEnumDefine.EEditFlag.Registered, Src.Device.Common.CEnumDefine.EEditFlag.Modified, Src.Device.Common.CEnumDefine.EEditFlag.Appended
                                     If IsEnableSendMode(sourceItem) Then
-                                        ' Slots are used strictly in order, so the source must not
-                                        ' hold more qualifying entries than slots were recorded,
-                                        ' or the array index runs past the end. Slots left over
-                                        ' after the source runs out keep their old contents.
+                                        ' Slots are used strictly in order, and the move stops once
+                                        ' the recorded slots are used up. Slots left over after the
+                                        ' source runs out keep their old contents.
+                                        If intDestIndexCount >= intReEditCount Then Exit For
                                         ConvertItem(sourceItem, destList.Item(ReEdit_ArrayIndex(intDestIndexCount)))
                                         intDestIndexCount = intDestIndexCount + 1
                                     End If

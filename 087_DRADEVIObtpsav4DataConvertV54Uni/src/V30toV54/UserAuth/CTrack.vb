@@ -48,8 +48,8 @@ Namespace V30toV54.UserAuth
             Dim intConvSourceIdx As Integer = 0
 
             ' Only entries from intStartIndex to the end of destList are scanned, and nothing is
-            ' converted unless intStartIndex is below the last index.
-            If intStartIndex < destList.Count - 1 Then
+            ' converted unless intStartIndex is at or below the last index.
+            If intStartIndex <= destList.Count - 1 Then
                 ' 変換先のコレクションを走査する
                 For i = intStartIndex To destList.Count - 1
                     ' Only Update and Delete entries in destList can receive converted data. For
@@ -84,6 +84,7 @@ Namespace V30toV54.UserAuth
                                 ' The existing destination object is overwritten in place, so
                                 ' destList keeps its order and count. The return value of
                                 ' ConvertItem is not needed here.
+                                If intConvSourceIdx >= intSearchArrayIdx Then Exit For
                                 ConvertItem(tmpObj, destList.Item(intSearchArray(intConvSourceIdx)))
                                 intConvSourceIdx = intConvSourceIdx + 1
                             Case Else

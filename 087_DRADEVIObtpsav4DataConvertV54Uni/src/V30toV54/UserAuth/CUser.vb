@@ -39,9 +39,9 @@ Namespace V30toV54.UserAuth
 			Dim cnt As Integer = 0
 			Dim index As Integer = 0
 
-			' If the start index is at or past the last dest index, nothing is collected and 0 is
+			' If the start index is past the last dest index, nothing is collected and 0 is
 			' returned.
-			If intStartIndex < destList.Count - 1 Then
+			If intStartIndex <= destList.Count - 1 Then
 				'処理対象の参照インデックスを作成
 				For i = intStartIndex To destList.Count - 1
 					Select Case destList.Item(i).EditFlag
@@ -61,6 +61,7 @@ Namespace V30toV54.UserAuth
 							Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, _
 							 v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, _
 							 v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+								If index >= cnt Then Exit For
 								ConvertItem(objSourceItem, destList(indexes(index)), oAppOption)
 								index += 1
 						End Select

@@ -53,9 +53,9 @@ Public Class CAbbr
         Dim dest() As Integer = Nothing
         Dim countAbbr As Integer = 0
         Dim emArray As CEnumDefine.EEditFlag
-        ' Work is done only when intStartIndex is below destList.Count - 1, so at least two
-        ' entries lie from the start index on. Otherwise 0 is returned and destList is untouched.
-        If intStartIndex < destList.Count - 1 Then
+        ' Work is done only when intStartIndex is at most destList.Count - 1, so at least one
+        ' entry lies from the start index on. Otherwise 0 is returned and destList is untouched.
+        If intStartIndex <= destList.Count - 1 Then
             For intIndex = intStartIndex To destList.Count - 1
                 emArray = destList(intIndex).EditFlag
                 If emArray = CEnumDefine.EEditFlag.Appended OrElse emArray = CEnumDefine.EEditFlag.Modified Then
@@ -72,15 +72,15 @@ Public Class CAbbr
                 For Each item As DataObjectV31.Device.Address.CAbbr In sourceList
                     '' Not sending ( delete ) 
                     Select Case item.EditFlag
-                        ' Entries with any other flag are skipped and use up no slot. Kept entries
-                        ' must not outnumber the collected slots, or dest(countAbbr) indexes past
-                        ' the array and throws.
+                        ' Entries with any other flag are skipped and use up no slot. The move
+                        ' stops once the collected slots are used.
                         Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
                             DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
                             DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                             If IsEnableSendMode(item) Then
                                 ' The slot already holds an entry, so ConvertItem overwrites its
                                 ' fields instead of creating a new one.
+                                If countAbbr >= intchangedIndexToAdd Then Exit For
                                 ConvertItem(item, destList(dest(countAbbr)))
                                 countAbbr += 1
                             End If

@@ -40,9 +40,9 @@ Namespace V31toV54.UserAuth
 			Dim intSetCount As Integer = CInt(0)
 
 			With destList
-				' Runs only when intStartIndex is before the last destination item; otherwise
-				' nothing is overwritten and 0 is returned.
-				If intStartIndex < .Count - 1 Then
+				' Runs only when intStartIndex is at or before the last destination item;
+				' otherwise nothing is overwritten and 0 is returned.
+				If intStartIndex <= .Count - 1 Then
 					For i = intStartIndex To .Count - 1
 						' Only unedited or delete-marked destination entries are collected as
 						' slots for reuse, in index order.
@@ -61,6 +61,7 @@ Namespace V31toV54.UserAuth
 								' next collected slot in turn, so source order decides which slot
 								' each one gets.
 								Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+									If intSetCount >= intDestCount Then Exit For
 									ConvertItem(sourceItem, .Item(intDestIndex(intSetCount)))
 									intSetCount = intSetCount + 1
 								Case Else

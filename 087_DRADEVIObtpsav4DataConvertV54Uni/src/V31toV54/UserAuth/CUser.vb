@@ -36,8 +36,8 @@ Public Class CUser
         intTargetIndex = 0
 
         With destList
-            ' Nothing is converted unless intStartIndex is below the last index of destList.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is converted unless intStartIndex is at or below the last index of destList.
+            If intStartIndex <= .Count - 1 Then
                 ' Records, in order, the positions of destination entries flagged Create or
                 ' Update. These are the only slots that receive converted data.
                 For i = intStartIndex To .Count - 1
@@ -57,6 +57,7 @@ Public Class CUser
                     For Each SourceItem As CUserInfo In sourceList
                         Select Case SourceItem.EditFlag
                             Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If intTargetIndex >= intCount Then Exit For
                                 ConvertItem(SourceItem, .Item(intIndex(intTargetIndex)), oAppOption)
                                 intTargetIndex = intTargetIndex + 1
                         End Select

@@ -33,9 +33,9 @@ Namespace V322toV53.Address
 			Dim intSourceIndex As Integer = 0
 
 			With destList
-				' Runs only when intStartIndex is at most Count - 2. With a start at the last
-				' entry or beyond, nothing is changed and 0 is returned.
-				If intStartIndex < .Count - 1 Then
+				' Runs only when intStartIndex is at most Count - 1. With a start beyond the last
+				' entry, nothing is changed and 0 is returned.
+				If intStartIndex <= .Count - 1 Then
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
 							Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -60,11 +60,10 @@ Namespace V322toV53.Address
 									' 送信モードが利用可能かチェックを行う。
 									' Check whether usable transmission mode.
 									If IsEnableSendMode(source) = True Then
-										' sourceList must not hold more qualifying entries than
-										' there are slots; otherwise
-										' arrayUpdateIndex(intSourceIndex) throws
-										' IndexOutOfRangeException. The slot's fields, including
-										' EditFlag, are overwritten from the source.
+										' The move stops once all slots are used. The slot's
+										' fields, including EditFlag, are overwritten from the
+										' source.
+										If intSourceIndex >= intUpdateCount Then Exit For
 										ConvertItem(source, .Item(arrayUpdateIndex(intSourceIndex)))
 										intSourceIndex = intSourceIndex + 1
 									End If

@@ -42,7 +42,7 @@ Public Class CTrack
         ' Positions in destList that are flagged Add or Update, from intStartIndex onward, are the
         ' only targets. For example, flags Normal, Add, Update, Normal at indexes 2 to 5 with a
         ' start of 2 give targets 3 and 4.
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex <= destList.Count - 1 Then
             For i = intStartIndex To destList.Count - 1
                 If destList(i).EditFlag = V53Enum.EEditFlag.Appended OrElse destList(i).EditFlag = V53Enum.EEditFlag.Modified Then
                     ReDim Preserve arrHit(cntHit)
@@ -57,6 +57,7 @@ Public Class CTrack
                         ' Qualifying source items are paired with the targets strictly in order.
                         ' Source items with any other edit flag are skipped and use up no target.
                         Case V322Enum.EEditFlag.Appended, V322Enum.EEditFlag.Registered, V322Enum.EEditFlag.Modified
+                            If cntAdd >= cntHit Then Exit For
                             cntDest = arrHit(cntAdd)
                             ConvertItem(sourceItem, destList(cntDest), IsMonochrome)
                             cntAdd += 1

@@ -34,9 +34,9 @@ Namespace V322toV54.Address
             ' 差分(開始位置～最終インデックス分)のみ処理する。
             Dim intPatternIndex() As Integer = Nothing
             Dim intPatternCount As Integer = 0
-            ' Only works when at least two destination entries lie at or after intStartIndex
-            ' (start < Count - 1). Otherwise nothing changes and 0 is returned.
-            If intStartIndex < (destList.Count - 1) Then
+            ' Only works when at least one destination entry lies at or after intStartIndex
+            ' (start <= Count - 1). Otherwise nothing changes and 0 is returned.
+            If intStartIndex <= (destList.Count - 1) Then
                 '編集フラグがNoneではない場合、該当するインデックスを 求める。
                 For intWork = intStartIndex To (destList.Count - 1)
                     ' Collects, in ascending order, the indexes of destination entries flagged
@@ -64,10 +64,10 @@ Namespace V322toV54.Address
                        V322.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' 追加DEL含まれている場合対象の更新内容を移し変え
                                 If IsEnableSendMode(source) Then
-                                    ' There must be no more qualifying source entries than
-                                    ' collected slots, or intPatternIndex raises
-                                    ' IndexOutOfRangeException. The destination entry is
-                                    ' overwritten in place, so it keeps its position in destList.
+                                    ' The move stops once all collected slots are used. The
+                                    ' destination entry is overwritten in place, so it keeps
+                                    ' its position in destList.
+                                    If intCount >= intPatternCount Then Exit For
                                     ConvertItem(source, destList(intPatternIndex(intCount)))
                                     intCount += 1
                                 End If

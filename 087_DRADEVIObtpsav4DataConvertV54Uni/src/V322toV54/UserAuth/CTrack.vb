@@ -45,7 +45,7 @@ Public Class CTrack
 		Dim i As Integer
 		objDest = destList
 		'変換先オブジェクトを補間
-		If intStartIndex < objDest.Count - 1 Then
+		If intStartIndex <= objDest.Count - 1 Then
 			For i = intStartIndex To objDest.Count - 1
 				'編集フラグによって処理を振り分け
 				Select Case objDest(i).EditFlag
@@ -74,6 +74,7 @@ Public Class CTrack
 						' other source entry is skipped and does not advance retIndex.
 						Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
 							'内部オブジェクトのコンバート処理
+							If retIndex >= index Then Exit For
 							Call ConvertItem(objSource, objDest(tmpIndex(retIndex)), IsMonochrome)
 							retIndex += 1
 

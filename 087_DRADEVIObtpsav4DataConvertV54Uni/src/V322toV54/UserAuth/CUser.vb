@@ -54,9 +54,9 @@ Namespace V322toV54.UserAuth
             Dim oItem As CControlData
             '変換先一覧の変換開始以降で変換元との対応関係を作る
             With destList
-                ' The pairing runs only when at least two entries remain from intStartIndex
+                ' The pairing runs only when at least one entry remains from intStartIndex
                 ' onward. Otherwise nothing is converted and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     '変換後の０番目は必ず変換されるので変換しないケースは１以降が対象
                     For index = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
@@ -83,6 +83,7 @@ Namespace V322toV54.UserAuth
                                     ' Pairing is by position. The nth source entry flagged NON,
                                     ' REF or DEL updates the nth destination entry flagged ADD or
                                     ' UPD. Other source entries are skipped without using a slot.
+                                    If intConvertDest >= intCnt Then Exit For
                                     ConvertItem(oItem, .Item(intConvertSource(intConvertDest)), oAppOption)
                                     intConvertDest += 1
                             End Select

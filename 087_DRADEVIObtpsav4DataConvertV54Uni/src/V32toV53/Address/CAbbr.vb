@@ -48,9 +48,9 @@ Namespace V32toV53.Address
             Dim intTargetItemCounter As Integer = 0
             Dim intTargetItems() As Integer = Nothing
 
-            ' The scan runs only when intStartIndex is below destList.Count - 1. Otherwise nothing
-            ' is touched and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            ' The scan runs only when intStartIndex is at most destList.Count - 1. Otherwise
+            ' nothing is touched and 0 is returned.
+            If intStartIndex <= destList.Count - 1 Then
                 For intTargetIndex As Integer = intStartIndex To destList.Count - 1
 
                     Select Case destList(intTargetIndex).EditFlag
@@ -75,15 +75,14 @@ Namespace V32toV53.Address
                             Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
-                                ' The number of source entries passing both the flag filter and
-                                ' the send mode filter must not exceed the number of recorded
-                                ' slots. Otherwise intTargetItems is indexed past its end and
-                                ' throws. If there are fewer, the remaining slots are left
-                                ' unchanged.
+                                ' Source entries passing both the flag filter and the send mode
+                                ' filter fill the recorded slots until they are used up. If
+                                ' there are fewer, the remaining slots are left unchanged.
                                 If IsEnableSendMode(source) Then
                                     ' ConvertItem also overwrites the slot's EditFlag with the
                                     ' converted source flag, so a slot that was Deleted can come
                                     ' out as Added or Edited.
+                                    If intTargetDestItemCounter >= intTargetItemCounter Then Exit For
                                     ConvertItem(source, destList(intTargetItems(intTargetDestItemCounter)))
                                     intTargetDestItemCounter = intTargetDestItemCounter + 1
                                 End If

@@ -22,9 +22,9 @@ Public Class CTrack
         Dim editObjIndex() As Integer = Nothing
         Dim editObjCount As Integer = 0
         Dim currentIndex As Integer = 0
-        ' Nothing is scanned or written unless intStartIndex is below Count - 1. For example, with
-        ' 5 destination records, a start index of 3 is processed but 4 is not.
-        If (intStartIndex < destList.Count - 1) Then
+        ' Nothing is scanned or written unless intStartIndex is at most Count - 1. For example,
+        ' with 5 destination records, a start index of 4 is processed but 5 is not.
+        If (intStartIndex <= destList.Count - 1) Then
             For index = intStartIndex To destList.Count - 1
                 Select Case destList.Item(index).EditFlag
                     Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -40,9 +40,8 @@ Public Class CTrack
                 For Each sourceItem As v3.DataObjectV32.Device.UserAuth.CTrackInfo In sourceList
                     Select Case sourceItem.EditFlag
                         Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
-                            ' There must be at least as many edited destination records as edited
-                            ' source records. Otherwise editObjIndex(currentIndex) runs past the
-                            ' end of the array.
+                            ' The move stops once all edited destination records are used.
+                            If currentIndex >= editObjCount Then Exit For
                             ConvertItem(sourceItem, destList.Item(editObjIndex(currentIndex)))
                             currentIndex += 1
                     End Select

@@ -44,8 +44,8 @@ Namespace V32toV54.Address
 			Address.CAbbr
 			Dim dest As DRADEVIO.bt.psa.v4.DataObjectV54.Device. _
 			Address.CAbbrCollection = destList
-			' The update runs only when at least two dest entries lie at or after intStartIndex.
-			If intStartIndex < dest.Count - 1 Then
+			' The update runs only when at least one dest entry lies at or after intStartIndex.
+			If intStartIndex <= dest.Count - 1 Then
 				' Collects, in ascending order, the indexes of dest entries flagged Modify or
 				' DeviceDelete. These are the slots that qualifying source entries are written
 				' into.
@@ -82,6 +82,7 @@ Namespace V32toV54.Address
 								If True = IsEnableSendMode(source) Then
 									' The dest item is not Nothing here, so ConvertItem fills that
 									' existing object instead of creating a new one.
+									If destUpdateListCount >= intUpdateListCount Then Exit For
 									ConvertItem(source, dest(intUpdateList( _
 									destUpdateListCount)))
 									destUpdateListCount += 1

@@ -39,9 +39,9 @@ Namespace V32toV54.UserAuth
             intDestEditPos = 0
             intDestCount = 0
             With destList
-                ' Nothing is moved unless intStartIndex is below the last index. With Count 5, a
-                ' start of 4 or more returns 0 and leaves destList unchanged.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved unless intStartIndex is at or below the last index. With Count 5,
+                ' a start of 5 or more returns 0 and leaves destList unchanged.
+                If intStartIndex <= .Count - 1 Then
                     'Get Edit Position
                     For i = intStartIndex To .Count - 1
                         ' Collects in order the destination positions marked Add or Edit. None and
@@ -73,6 +73,7 @@ Namespace V32toV54.UserAuth
                                 Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If intDestCount >= intDestEditPos Then Exit For
                                     ConvertItem(itemSource, .Item(arrDestEditPos(intDestCount)))
                                     intDestCount += 1
                             End Select

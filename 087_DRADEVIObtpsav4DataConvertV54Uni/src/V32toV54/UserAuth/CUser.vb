@@ -65,7 +65,7 @@ Namespace V32toV54.UserAuth
                 , intDestReadCnt As Integer = 0
 
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' Only destination entries flagged Add or None can receive data. Every
                         ' other flag skips the slot, so those entries keep their current content.
@@ -92,6 +92,7 @@ Namespace V32toV54.UserAuth
                                     , v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified _
                                     , v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
 
+                                    If intDestReadCnt >= intDestCnt Then Exit For
                                     ConvertItem(oSourceItem, .Item(intDestListIndex(intDestReadCnt)), oAppOption)
                                     intDestReadCnt += 1
                             End Select

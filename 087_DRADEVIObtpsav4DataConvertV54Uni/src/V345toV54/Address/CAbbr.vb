@@ -55,9 +55,9 @@ Namespace V345toV54.Address
 			Dim sourceChild As DataObjectV345.Device.Address.CAbbr
 
 			With destList
-				' Nothing is done and 0 is returned unless intStartIndex is below the last index
-				' of destList.
-				If intStartIndex < (.Count - 1) Then
+				' Nothing is done and 0 is returned unless intStartIndex is at or below the last
+				' index of destList.
+				If intStartIndex <= (.Count - 1) Then
 					For intSearchFlag = intStartIndex To (.Count - 1)
 						Select Case .Item(intSearchFlag).EditFlag
 							Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -82,6 +82,7 @@ Namespace V345toV54.Address
 										' in order. The dest entry is filled in place, and fields
 										' that ConvertItem does not write keep their earlier
 										' values.
+										If intDestArray >= intResultValue Then Exit For
 										ConvertItem(sourceChild, .Item(intSourceArray(intDestArray)))
 										intDestArray += 1
 									End If

@@ -58,8 +58,8 @@ Public Class CTrack
 
         ' The n-th source entry flagged Delete, NoTarget or Change is written into the n-th
         ' destination entry flagged Add or Change at or after intStartIndex. Source entries
-        ' flagged Add are skipped and never consume a slot. The qualifying source entries must not
-        ' outnumber these slots, or intDestIdxList(intCnt) runs past the end of the array.
+        ' flagged Add are skipped and never consume a slot. The move stops once these slots are
+        ' used.
         Dim intDestIdxList() As Integer = Nothing       ' 追加or修正する項目のインデックス一覧 
         Dim intIdx As Integer = 0                       '   〃          の配列のインデックス
         Dim intCnt As Integer = 0                       ' 移し換えた件数
@@ -67,7 +67,7 @@ Public Class CTrack
         Dim i As Integer
         With destList
             ' 移し変え先が存在する場合
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 ' 該当する項目を抽出する
                 For i = intStartIndex To .Count - 1
                     ' 移し変え先が追加or修正の場合
@@ -90,6 +90,7 @@ Public Class CTrack
                                     V345.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                     V345.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' 追加or修正する
+                                If intCnt >= intIdx Then Exit For
                                 ConvertItem(Work, .Item(intDestIdxList(intCnt)), IsMonochrome)
                                 intCnt += 1
                         End Select

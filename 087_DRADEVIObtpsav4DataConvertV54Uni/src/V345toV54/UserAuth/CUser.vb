@@ -24,9 +24,9 @@ Namespace V345toV54.UserAuth
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As v345.CUserInfoCollection, ByRef destList As CUserInfoCollection, ByVal intStartIndex As Integer, ByVal oAppOption As CAppOption) As Integer
 
-            ' Work is done only when intStartIndex is at most destList.Count - 2; otherwise
+            ' Work is done only when intStartIndex is at most destList.Count - 1; otherwise
             ' nothing is touched and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 Dim i As Integer
                 'destIndexListを作成する
                 Dim destIndexList() As Integer = Nothing
@@ -58,6 +58,7 @@ Namespace V345toV54.UserAuth
                     For Each sourceItem As v345.CUserInfo In sourceList
                         Select Case sourceItem.EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If destIndex >= destIndexListCount Then Exit For
                                 ConvertItem(sourceItem, destList.Item(destIndexList(destIndex)), oAppOption)
                                 destIndex += 1
 

@@ -54,7 +54,7 @@ Public Class CAbbr
             With destList
                 ' Only entries from intStartIndex onward are candidate slots. When this test
                 ' fails, none are recorded and the method returns 0.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For count = intStartIndex To destList.Count - 1
                         Select Case destList(count).EditFlag
                             Case v53.Device.Common.CEnumDefine.EEditFlag.Modified, v53.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -78,12 +78,13 @@ Public Class CAbbr
                         Case v34.Device.Common.CEnumDefine.EEditFlag.Appended _
                             , v34.Device.Common.CEnumDefine.EEditFlag.Modified _
                             , v34.Device.Common.CEnumDefine.EEditFlag.Deleted
-                            ' Each qualifying source entry takes the next recorded slot, so the
-                            ' source must not hold more of them than intChgNum. Source entries
-                            ' with other flags, or that cannot be sent, use no slot.
+                            ' Each qualifying source entry takes the next recorded slot until all
+                            ' intChgNum are used. Source entries with other flags, or that cannot
+                            ' be sent, use no slot.
                             If IsEnableSendMode(abbr) = True Then
                                 ' ConvertItem fills the instance held at that slot, and slots are
                                 ' used in the order the source entries appear.
+                                If intBlnFindIndex >= intChgNum Then Exit For
                                 ConvertItem(abbr, destList(blnFind(intBlnFindIndex)))
                                 intBlnFindIndex += 1
                             End If

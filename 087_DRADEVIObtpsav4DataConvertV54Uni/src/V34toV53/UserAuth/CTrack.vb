@@ -27,10 +27,10 @@ Namespace V34toV53.UserAuth
             Dim intEditDestIndex As Integer() = Nothing
             Dim intEditDestIndexCount As Integer = 0
 
-            ' The scan runs only when intStartIndex is below the last index. With destList.Count
-            ' of 5, start 3 scans indexes 3 and 4, but start 4 scans nothing and the function
-            ' returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            ' The scan runs only when intStartIndex is at or below the last index. With
+            ' destList.Count of 5, start 3 scans indexes 3 and 4, start 4 scans index 4, and
+            ' start 5 scans nothing and the function returns 0.
+            If intStartIndex <= destList.Count - 1 Then
                 '今回追加分のコレクションをチェックし、編集フラグがADDとEDITのみのInfoのindexを取得
                 For i = intStartIndex To destList.Count - 1
                     'EDITFLAG="ADD,EDIT"の場合
@@ -49,12 +49,13 @@ Namespace V34toV53.UserAuth
                     ' Source items flagged None, Add or Edit are matched to the collected
                     ' destination indexes by position, so the k-th such source item updates the
                     ' k-th Add/Edit entry. If there are more of these source items than collected
-                    ' indexes, intEditDestIndex is indexed past its end and throws.
+                    ' indexes, the move stops once the indexes are used.
                     For Each sourceItem As CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
                             Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                                 'EDITFLAG = "NONE", "Add", "Edit"の場合
                                 '情報を更新
+                                If intCount >= intEditDestIndexCount Then Exit For
                                 ConvertItem(sourceItem, destList.Item(intEditDestIndex(intCount)))
                                 intCount = intCount + 1
                             Case Else

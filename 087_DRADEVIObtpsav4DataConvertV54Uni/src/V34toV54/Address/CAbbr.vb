@@ -50,9 +50,9 @@ Namespace V34toV54.Address
 			Dim intLoopIndex As Integer = 0
 
 			With destList
-				' Nothing is scanned or written unless intStartIndex is below the last index of
-				' destList. In that case the method returns 0.
-				If (intStartIndex < (.Count - 1)) Then
+				' Nothing is scanned or written unless intStartIndex is at or below the last index
+				' of destList. Otherwise the method returns 0.
+				If (intStartIndex <= (.Count - 1)) Then
 					For i = intStartIndex To (.Count - 1)
 						Select Case .Item(i).EditFlag
 							Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -73,9 +73,8 @@ Namespace V34toV54.Address
 						'機器設定から1件ずつデータを取得
 						For Each sourceItem As DataObjectV34.Device.Address.CAbbr In sourceList
 							' Only Update, DeleteAdd and Unknown source entries that also pass
-							' IsEnableSendMode use up a slot. There must be at least as many such
-							' entries as there are collected slots, or pendingIndex(iCount) goes
-							' past the end of the array and throws.
+							' IsEnableSendMode use up a slot. The move stops once the collected
+							' slots are used.
 							Select Case sourceItem.EditFlag
 								Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
 									'追加、削除のレコードは対象外とする
@@ -84,6 +83,7 @@ Namespace V34toV54.Address
 										' The existing slot is passed in, so ConvertItem
 										' overwrites it in place. Its Add or Delete flag is
 										' replaced by the flag mapped from the source entry.
+										If iCount >= intLoopIndex Then Exit For
 										ConvertItem(sourceItem, .Item(pendingIndex(iCount)))
 										iCount += 1
 									End If

@@ -46,9 +46,9 @@ Namespace V34toV54.UserAuth
             'カウンタ
             Dim intCount As Integer = 0
 
-            ' Nothing is scanned or copied unless the start index is below the last index of the
-            ' destination, and 0 is returned in that case.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is scanned or copied unless the start index is at or below the last index
+            ' of the destination; otherwise 0 is returned.
+            If intStartIndex <= destList.Count - 1 Then
                 'インデックスの設定
                 For i = intStartIndex To destList.Count - 1
                     ' Only NotUse and Remove entries count as free slots. Their indexes are
@@ -82,9 +82,9 @@ Namespace V34toV54.UserAuth
                             Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered, _
                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
-                                ' This relies on there being at least as many free slots as
-                                ' copyable source entries, because intCount indexes the collected
-                                ' slot list directly.
+                                ' intCount indexes the collected slot list directly, so the copy
+                                ' stops once the free slots are used up.
+                                If intCount >= intIndexCount Then Exit For
                                 ConvertItem(obj, destList.Item(intIndex(intCount)))
                                 intCount += 1
                             Case Else

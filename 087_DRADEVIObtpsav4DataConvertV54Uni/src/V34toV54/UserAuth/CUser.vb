@@ -25,9 +25,8 @@ Namespace V34toV54.UserAuth
         ''' <summary>
         ''' Overwrites existing destination entries in place and returns how many were written.
         ''' Destination slots are taken from intStartIndex on, in index order, and only those
-        ''' flagged Add or NoChange. Qualifying source entries fill those slots one by one. There
-        ''' must be no more qualifying source entries than slots, because iPickup is indexed by
-        ''' iCount2 with no bound check.
+        ''' flagged Add or NoChange. Qualifying source entries fill those slots one by one until
+        ''' the slots are used.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As DRADEVIO.bt.psa.V4.DataObjectV34.Device.UserAuth.CUserInfoCollection, ByRef destList As DRADEVIO.bt.psa.V4.DataObjectV54.Device.UserAuth.CUserInfoCollection, ByVal intStartIndex As Integer, ByVal oAppOption As CAppOption) As Integer
             Dim i As Integer
@@ -38,9 +37,9 @@ Namespace V34toV54.UserAuth
             iCount2 = 0
 
             'acrescentar itens
-            If intStartIndex < destList.Count - 1 Then
-                ' This runs only when intStartIndex is below the last index. For example, with
-                ' Count 5 and start 4 the method returns 0 and writes nothing.
+            If intStartIndex <= destList.Count - 1 Then
+                ' This runs only when intStartIndex is at or below the last index. For example,
+                ' with Count 5 and start 5 the method returns 0 and writes nothing.
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
                         Case DRADEVIO.bt.psa.V4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -62,6 +61,7 @@ Namespace V34toV54.UserAuth
                             Case DRADEVIO.bt.psa.V4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DRADEVIO.bt.psa.V4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  DRADEVIO.bt.psa.V4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                                If iCount2 >= iCount1 Then Exit For
                                 ConvertItem(oSource, destList.Item(iPickup(iCount2)), oAppOption)
                                 iCount2 += 1
                         End Select

@@ -60,10 +60,10 @@ Namespace V401toV54.Address
             Dim arrEditIndex() As Integer = Nothing
 
             With destList
-                ' The scan only runs when intStartIndex is below Count - 1; otherwise nothing is
-                ' written and 0 is returned. For example, with 5 items a start of 4 or more skips
+                ' The scan only runs when intStartIndex is at most Count - 1; otherwise nothing is
+                ' written and 0 is returned. For example, with 5 items a start of 5 or more skips
                 ' all work.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     'Index of inserted or deleted item is just registered at the array.
                     For i = intStartIndex To .Count - 1
                         'Check EditFlag
@@ -93,6 +93,7 @@ Namespace V401toV54.Address
                                         ' ConvertItem writes into it rather than allocating a new
                                         ' one, and its EditFlag is replaced with the flag mapped
                                         ' from the source.
+                                        If j >= intEditCount Then Exit For
                                         ConvertItem(sourceItem, .Item(arrEditIndex(j)))
                                         j += 1
                                     End If

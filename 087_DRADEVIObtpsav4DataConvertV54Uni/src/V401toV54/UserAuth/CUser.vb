@@ -27,7 +27,7 @@ Public Class CUser
         intCount = 0
         Dim array() As Integer = Nothing
         With destList
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -43,6 +43,7 @@ Public Class CUser
                             Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered _
                             , DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
 
+                                If intCount >= index Then Exit For
                                 Call ConvertItem(source, .Item(array(intCount)), oAppOption)
                                 intCount += 1
                             Case Else

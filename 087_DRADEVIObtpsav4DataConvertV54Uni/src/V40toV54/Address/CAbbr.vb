@@ -125,9 +125,9 @@ Public Class CAbbr
         ' reset(-1) declares an empty array. It grows by one element for each free slot found.
         Dim reset(-1) As Integer
         Dim ConvertedIndex As Integer = 0
-        ' Slots are scanned only when intStartIndex is below destList.Count - 1. A start at the
-        ' last index or beyond returns 0 without touching destList.
-        If (intStartIndex < (destList.Count - 1)) Then
+        ' Slots are scanned only when intStartIndex is at most destList.Count - 1. A start
+        ' beyond the last index returns 0 without touching destList.
+        If (intStartIndex <= (destList.Count - 1)) Then
             'resetフラグが設定されている値を取得
             For i = intStartIndex To destList.Count - 1
                 '全て選択かresetされているもので、該当するものを取得
@@ -159,8 +159,8 @@ Public Class CAbbr
                             If (IsEnableSendMode(bbr) = True) Then
                                 ' The existing slot object is passed in, so ConvertItem overwrites
                                 ' it rather than creating a new one. reset has only Cont elements,
-                                ' so an eligible source entry past that count indexes beyond the
-                                ' end of reset.
+                                ' so the move stops once they are used.
+                                If ConvertedIndex >= Cont Then Exit For
                                 ConvertItem(bbr, destList(reset(ConvertedIndex)))
                                 ConvertedIndex += 1
                             End If

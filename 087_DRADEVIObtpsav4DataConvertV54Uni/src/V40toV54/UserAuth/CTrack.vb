@@ -31,9 +31,9 @@ Public Class CTrack
         Dim t_iResultCount As Integer = 0
 
         With destList
-            ' Scanning only runs when at least two slots remain from intStartIndex onward.
+            ' Scanning only runs when at least one slot remains from intStartIndex onward.
             ' Otherwise nothing is converted and 0 is returned.
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
                 For t_iRow = intStartIndex To .Count - 1
                     ' Only destination rows flagged Modify or None can be overwritten. Their
                     ' indexes are gathered in order, so the n-th qualifying source fills the n-th
@@ -49,11 +49,12 @@ Public Class CTrack
                 Next
 
                 If t_iCount > 0 Then
-                    ' A source item counts only when its flag is None, Add or Modify. The number
-                    ' of qualifying source items must not exceed the slots collected above.
+                    ' A source item counts only when its flag is None, Add or Modify. The move
+                    ' stops once the slots collected above are used.
                     For Each t_sourceItem As DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CTrackInfo In sourceList
                         Select Case t_sourceItem.EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If t_iResultCount >= t_iCount Then Exit For
                                 ConvertItem(t_sourceItem, destList.Item(t_aryNeedConverIndex(t_iResultCount)))
                                 t_iResultCount = t_iResultCount + 1
                             Case Else

@@ -57,9 +57,9 @@ Namespace V40toV54.UserAuth
                 ' Only destination entries from intStartIndex onward that are flagged Add or Edit
                 ' are collected as targets. For example, with Count 5, start 1 and flags Add,
                 ' None, Edit, Add at indexes 1 to 4, the targets are 1, 3 and 4. When
-                ' intStartIndex is Count - 1 or greater, no targets are collected and nothing is
+                ' intStartIndex is Count or greater, no targets are collected and nothing is
                 ' moved.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -84,6 +84,7 @@ Namespace V40toV54.UserAuth
                                  DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' ConvertItem fills the existing destination object in place, so
                                 ' its return value is not needed here.
+                                If intIndex >= intMaxDestIndex Then Exit For
                                 ConvertItem(objItem, .Item(intDestIndex(intIndex)), oAppOption)
                                 intIndex += 1
                         End Select

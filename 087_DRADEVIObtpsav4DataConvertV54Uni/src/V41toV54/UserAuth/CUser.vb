@@ -46,9 +46,9 @@ Public Class CUser
 		Dim k As Integer = 0
 		Dim obj As DataObjectV41.Device.UserAuth.CUserInfo
 		With destList
-			' The work runs only when the start index is below the last index, so a start index on
-			' the last item or beyond converts nothing and returns 0.
-			If intStartIndex < .Count - 1 Then
+			' The work runs only when the start index is at or below the last index, so a start
+			' index beyond the last item converts nothing and returns 0.
+			If intStartIndex <= .Count - 1 Then
 				' 開始位置から末尾までのインデックス取得
 				For i = intStartIndex To .Count - 1
 					' Collects, in order, the positions from intStartIndex onward whose edit flag
@@ -73,6 +73,7 @@ Public Class CUser
 								' Converts into the existing destination item, so that item keeps
 								' its place in destList. The return value counts these in-place
 								' conversions.
+								If k >= j Then Exit For
 								ConvertItem(obj, .Item(index(k)), oAppOption)
 								k += 1
 						End Select

@@ -73,9 +73,9 @@ Public Class CAbbr
 
 		With destList
 
-			' When intStartIndex is at or past the last index of destList, the function exits with
+			' When intStartIndex is past the last index of destList, the function exits with
 			' its default return value of 0 and nothing is written.
-			If intStartIndex >= .Count - 1 Then
+			If intStartIndex >= .Count Then
 				Exit Function
 			End If
 
@@ -103,11 +103,11 @@ Public Class CAbbr
 					Select Case source.EditFlag
 						Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
 
-							' Qualifying source entries must not outnumber target positions, or
-							' intTargetIndex(intExecuteIndex) throws IndexOutOfRangeException.
+							' Once all target positions are used, the move stops.
 							If IsEnableSendMode(source) Then
 								' The target is not Nothing here, so ConvertItem fills that
 								' existing item in place instead of creating one.
+								If intExecuteIndex >= intTargetCount Then Exit For
 								ConvertItem(source, .Item(intTargetIndex(intExecuteIndex)))
 								intExecuteIndex += 1
 							End If

@@ -72,9 +72,9 @@ Namespace V421toV54.UserAuth
             With destList
 
                 ' Only destination slots from intStartIndex on are scanned, and only when
-                ' intStartIndex is below the last index. Otherwise no slot is collected and the
-                ' method returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' intStartIndex is at or below the last index. Otherwise no slot is collected and
+                ' the method returns 0.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
 
                         'CPの変換元のEditFlagの状態を調べる
@@ -124,6 +124,7 @@ Namespace V421toV54.UserAuth
                                 'NewRemove = 新規登録後削除状態（未送信)
                                 'Del = 削除
 
+                                If intReturnLength >= intIndex Then Exit Do
                                 ConvertItem(item, (.Item(intIndexList(intReturnLength))), IsMonochrome)
                                 ' Counts both the slots filled and the source items written, since
                                 ' each write uses exactly one slot.

@@ -28,7 +28,7 @@ Public Class CUser
         With destList
             '****Checkされたレコードを転記する****
             '変換対象のレコードを収集する
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For intIndex = intStartIndex To .Count - 1
                     ' Only destination records flagged AddNew or Unchanged can receive source
                     ' data. Other flags are skipped and take no slot.
@@ -60,6 +60,7 @@ Public Class CUser
                         ' The nth source record that passes the flag filter fills the nth
                         ' collected destination slot, so intSourceIndex must advance exactly once
                         ' per converted record to keep the pairing in step.
+                        If intSourceIndex >= intCheckIndex Then Exit For
                         ConvertItem(primaryItem, .Item(intCheckState(intSourceIndex)), oAppOption)
                         intSourceIndex = intSourceIndex + 1
                     Next

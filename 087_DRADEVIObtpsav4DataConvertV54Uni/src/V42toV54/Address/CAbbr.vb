@@ -45,8 +45,8 @@ Public Class CAbbr
 
         ' Only destination entries from intStartIndex onward whose flag is Edit or Delete are
         ' reused as slots. Their indexes are collected in order. Nothing is converted when
-        ' intStartIndex is not below the last index of destList.
-        If intStartIndex < destList.Count - 1 Then
+        ' intStartIndex is past the last index of destList.
+        If intStartIndex <= destList.Count - 1 Then
             For intSearchCnt = intStartIndex To destList.Count - 1
                 Select Case destList(intSearchCnt).EditFlag
                     Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -74,6 +74,7 @@ Public Class CAbbr
                             If IsEnableSendMode(sourceItem) = True Then
                                 ' The existing destination object is updated in place, so fields
                                 ' not assigned by ConvertItem keep their current values.
+                                If intCnt >= intArrayCnt Then Exit For
                                 ConvertItem(sourceItem, _
                                             destList(intReplaceId(intCnt)))
                                 intCnt += 1

@@ -47,7 +47,7 @@ Public Class CTrack
         ' eligible source items are written into those slots, and the method returns 2.
         With destList
             '設定されていないインデックスを検索
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     ' The empty Edit and Add cases fall through to the index recording below.
                     ' Every other flag skips the item.
@@ -73,6 +73,7 @@ Public Class CTrack
                                  DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
 
+                                If intDestArray >= intWriteIndex Then Exit For
                                 CTrack.ConvertItem(sourceItem, .Item(intArray(intDestArray)), IsMonochrome)
                                 intDestArray = intDestArray + 1
                             Case Else

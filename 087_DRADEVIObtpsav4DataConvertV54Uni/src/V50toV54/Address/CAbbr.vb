@@ -71,7 +71,7 @@ Namespace V50toV54.Address
 			' インデックスの保持
 			'   （変換先のIndexと設定する変換元のIndexを保持する）
 			With destList
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					' Only destination entries from intStartIndex onward whose EditFlag is Modify
 					' or NE become slots for overwriting. All other destination entries are left
 					' untouched.
@@ -103,9 +103,8 @@ Namespace V50toV54.Address
 									If IsEnableSendMode(_sourceCAbbr) Then
 										' The slot entry is not Nothing here because its EditFlag
 										' was read above, so ConvertItem overwrites its fields in
-										' place. There must be no more qualifying sources than
-										' collected slots, or _intIndexList is indexed past its
-										' end.
+										' place. The move stops once the collected slots are used.
+										If _procCount >= _intCnt Then Exit For
 										ConvertItem(_sourceCAbbr, .Item(_intIndexList(_procCount)))
 										_procCount += 1
 									End If

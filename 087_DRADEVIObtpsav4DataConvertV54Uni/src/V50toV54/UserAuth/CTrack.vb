@@ -30,9 +30,9 @@ Namespace V50toV54.UserAuth
             destArrayCount = 0
             converted = 0
             With destList
-                ' Nothing is converted and 0 is returned unless intStartIndex is below the last
-                ' index of destList.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is converted and 0 is returned unless intStartIndex is at or below the
+                ' last index of destList.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -55,6 +55,7 @@ Namespace V50toV54.UserAuth
                                 Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Because dest is passed in, the existing object is filled in
                                     ' place and the return value is not needed.
+                                    If converted >= destArrayCount Then Exit For
                                     ConvertItem(item1, .Item(sourceArray(converted)), IsMonochrome)
                                     converted = converted + 1
                             End Select

@@ -24,9 +24,9 @@ Namespace V50toV54.UserAuth
             Dim intMoveCount As Integer = 0
 
 
-            ' Nothing is moved unless intStartIndex is below the last destination index, so at
-            ' least two destination items must remain from that index on.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved unless intStartIndex is at or below the last destination index,
+            ' so at least one destination item must remain from that index on.
+            If intStartIndex <= destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
                         Case DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -48,7 +48,8 @@ Namespace V50toV54.UserAuth
                                  DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The n-th source item flagged Reference, Add or Edit overwrites
                                 ' the destination item at the n-th recorded Add or Edit slot.
-                                ' There must be no more such source items than recorded slots.
+                                ' The move stops once the recorded slots are used.
+                                If intMoveCount >= intEditCount Then Exit For
                                 ConvertItem(source, destList(intEditIndex(intMoveCount)), oAppOption, IsMonochrome)
                                 intMoveCount += 1
                         End Select

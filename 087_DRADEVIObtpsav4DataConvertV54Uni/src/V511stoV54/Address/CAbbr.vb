@@ -52,10 +52,10 @@ Namespace V511stoV54.Address
 
             Dim sourceItem As DataObjectV511s.Device.Address.CAbbr
             With destList
-                ' The scan runs only when intStartIndex is below Count - 1. With Count 5, a start
-                ' of 3 scans indices 3 and 4. A start of 4 or more, or an empty list, returns 0
+                ' The scan runs only when intStartIndex is at most Count - 1. With Count 5, a start
+                ' of 3 scans indices 3 and 4. A start of 5 or more, or an empty list, returns 0
                 ' with no changes.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     ' Find list need edit
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
@@ -72,8 +72,7 @@ Namespace V511stoV54.Address
                     If j > 0 Then
                         ' The k-th qualifying source entry overwrites the destination entry at
                         ' iIndex(k), so the two are paired purely by order. If more source entries
-                        ' qualify than there are j slots, iIndex(k) throws
-                        ' IndexOutOfRangeException.
+                        ' qualify than there are j slots, the move stops once they are used.
                         For Each sourceItem In sourceList
                             Select Case sourceItem.EditFlag
                                 ' Source entries flagged Deleted, UnUpdated or Updated are
@@ -84,6 +83,7 @@ Namespace V511stoV54.Address
                                         ' The destination entry is edited in place, because
                                         ' ConvertItem only creates a new object when dest is
                                         ' Nothing.
+                                        If k >= j Then Exit For
                                         ConvertItem(sourceItem, .Item(iIndex(k)))
                                         k = k + 1
                                     End If

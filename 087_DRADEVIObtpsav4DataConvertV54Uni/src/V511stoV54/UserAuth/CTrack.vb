@@ -43,9 +43,9 @@ Namespace V511stoV54.UserAuth
 
             Dim item_s As DataObjectV511s.Device.UserAuth.CTrackInfo
 
-            ' If intStartIndex is the last index or beyond, nothing is converted and 0 is
+            ' If intStartIndex is beyond the last index, nothing is converted and 0 is
             ' returned.
-            If (intStartIndex < _destList.Count - 1) Then
+            If (intStartIndex <= _destList.Count - 1) Then
                 For listIndex = intStartIndex To _destList.Count - 1
                     Select Case _destList(listIndex).EditFlag
                         Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -75,6 +75,7 @@ Namespace V511stoV54.UserAuth
 
                         ' The return value is ignored because the destination item is non-null and
                         ' is updated in place.
+                        If ConvertCnt >= ArrayCnt Then Exit For
                         ConvertItem( _
                         item_s, _
                         _destList(ArrayIndexes(ConvertCnt)) _

@@ -36,9 +36,9 @@ Namespace V511stoV54.UserAuth
             Dim oSourceInfo As CUserInfo
 
             With destList
-                ' Nothing is filled, and 0 is returned, unless at least two records lie from
+                ' Nothing is filled, and 0 is returned, unless at least one record lies from
                 ' intStartIndex to the end.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     For i = intStartIndex To .Count - 1
                         ' Only NORMAL and DELETE records are reusable slots. Every other flag is
                         ' skipped. For example, flags NORMAL, NEW, DELETE, NORMAL at indexes 2 to
@@ -62,6 +62,7 @@ Namespace V511stoV54.UserAuth
                                 ' Source records of these three kinds fill the slots in order.
                                 ' Records with other flags take no slot.
                                 Case v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If index >= nCount Then Exit For
                                     ConvertItem(oSourceInfo, .Item(aIndexList(index)), oAppOption)
                                     index += 1
                             End Select

@@ -40,10 +40,10 @@ Namespace V512stoV54.Address
             Dim intTransCount As Integer = 0
             Dim destWork As CAbbrCollection = destList
 
-            ' Nothing is written unless intStartIndex is below Count - 1, so at least two slots
-            ' remain; with 10 slots, a start of 8 scans slots 8 and 9, while a start of 9 returns
-            ' 0.
-            If intStartIndex < destWork.Count - 1 Then
+            ' Nothing is written unless intStartIndex is at most Count - 1, so at least one slot
+            ' remains; with 10 slots, a start of 8 scans slots 8 and 9, a start of 9 scans slot 9,
+            ' while a start of 10 returns 0.
+            If intStartIndex <= destWork.Count - 1 Then
                 For i = intStartIndex To destWork.Count - 1
                     ' Only slots whose edit flag is Modify or Add are collected as targets; every
                     ' other slot is left unchanged.
@@ -69,9 +69,9 @@ Namespace V512stoV54.Address
                                 ' 利用不可の場合は条件コードが存在しないため continue
                                 If IsEnableSendMode(obj) Then
                                     ' Qualifying source entries fill the collected slots in order,
-                                    ' so the first goes to the slot in aryIndex(0). There must be
-                                    ' no more qualifying source entries than collected slots, or
-                                    ' aryIndex(intCount) is out of range.
+                                    ' so the first goes to the slot in aryIndex(0). The move stops
+                                    ' once the collected slots are used.
+                                    If intCount >= intTransCount Then Exit For
                                     DRADEVIO.bt.psa.v4.DataConvertV54.UnityToUnity.V512stoV54.Address.CAbbr.ConvertItem(obj, destWork.Item(aryIndex(intCount)))
                                     intCount += 1
                                 End If

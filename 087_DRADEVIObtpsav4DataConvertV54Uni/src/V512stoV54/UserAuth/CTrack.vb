@@ -57,7 +57,7 @@ Public Class CTrack
         With destList
 
             '͉ǂ܂ICfbNXw܂ŊOȂ
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
 
                 '͉ǂ܂ICfbNXw܂ŌJԂ
                 For i = intStartIndex To .Count - 1
@@ -99,10 +99,10 @@ Public Class CTrack
                             Case SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Registered
                                 ' The nth Add, Modify or Obsolete source entry overwrites the nth
                                 ' Add or Modify target found from intStartIndex. Both lists must
-                                ' therefore hold their edited entries in the same order, and the
-                                ' source may not hold more of them than targets were found. The
-                                ' list item is changed in place, so the returned reference is not
-                                ' needed.
+                                ' therefore hold their edited entries in the same order; the move
+                                ' stops once the targets found are used. The list item is changed
+                                ' in place, so the returned reference is not needed.
+                                If intDestIndex >= intCount Then Exit For
                                 ConvertItem(sourceElement, destList(intIndexes(intDestIndex)), IsMonochrome)
                                 intDestIndex += 1
                             Case SrcCommon.CEnumDefine.EEditFlag.Registered

@@ -40,10 +40,10 @@ Public Class CUser
         ' replaced.
         With destList
 
-            ' Only entries from intStartIndex onward are matched. The check uses Count - 1, so a
-            ' start at the last index also does nothing. Example: Count = 5 and start 3 scans
-            ' indices 3 and 4, but start 4 scans none and 0 is returned.
-            If intStartIndex < (.Count - 1) Then
+            ' Only entries from intStartIndex onward are matched. The check includes Count - 1,
+            ' so a start at the last index scans that index. Example: Count = 5 and start 3 scans
+            ' indices 3 and 4, start 4 scans index 4, and start 5 scans none and 0 is returned.
+            If intStartIndex <= (.Count - 1) Then
                 For i = intStartIndex To (.Count - 1)
                     If .Item(i).EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified OrElse _
                             .Item(i).EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted Then
@@ -65,6 +65,7 @@ Public Class CUser
                                 ' delete, so both lists must list their edited users in the same
                                 ' order. The dest entry is changed in place and the return value
                                 ' is not needed.
+                                If ModifyCount >= LastIndex Then Exit For
                                 ConvertItem(Source, .Item(DstIndexArray(ModifyCount)), oAppOption)
                                 ModifyCount += 1
                         End Select

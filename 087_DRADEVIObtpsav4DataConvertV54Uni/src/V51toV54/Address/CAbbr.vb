@@ -49,10 +49,10 @@ Namespace V51toV54.Address
 
             'New
             With destList
-                ' Scanning happens only when intStartIndex is at least two below Count. With Count
-                ' 5, start 3 scans slots 3 and 4, but start 4 scans nothing. An empty destList
-                ' (Count - 1 = -1) is skipped entirely.
-                If intStartIndex < .Count - 1 Then
+                ' Scanning happens only when intStartIndex is below Count. With Count 5, start 3
+                ' scans slots 3 and 4, start 4 scans slot 4, and start 5 scans nothing. An empty
+                ' destList (Count - 1 = -1) is skipped entirely.
+                If intStartIndex <= .Count - 1 Then
                     'index分の短縮が作成済み
                     'NEWに対象となるデータがあるか調査し、あればデータを作成する
                     For intLoop = intStartIndex To .Count - 1
@@ -83,8 +83,9 @@ Namespace V51toV54.Address
                                         ' Source items are paired with flagged slots purely by
                                         ' order: the j-th qualifying source item overwrites the
                                         ' j-th Edit/Add slot, whatever its AbbrNo. If more source
-                                        ' items qualify than slots were flagged, target(j) runs
-                                        ' past the array and throws IndexOutOfRangeException.
+                                        ' items qualify than slots were flagged, the move stops
+                                        ' once the slots are used.
+                                        If j >= lngCount Then Exit For
                                         CAbbr.ConvertItem(sourceItem, .Item(target(j)))
                                         j += 1
                                     End If

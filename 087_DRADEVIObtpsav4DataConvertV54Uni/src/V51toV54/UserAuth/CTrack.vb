@@ -46,8 +46,8 @@ Public Class CTrack
         Dim iUpdateCnt As Integer = 0
 
         With destList
-            ' Nothing is moved and 0 is returned unless intStartIndex is below Count - 1.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved and 0 is returned unless intStartIndex is at most Count - 1.
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case VDO54.Device.Common.CEnumDefine.EEditFlag.Modified, VDO54.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -68,6 +68,7 @@ Public Class CTrack
                                  VDO51.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' ConvertItem fills the existing destination object in place, so
                                 ' its return value is not needed here.
+                                If iUpdateArray >= iUpdateCnt Then Exit For
                                 ConvertItem(item, .Item(destListWork(iUpdateArray)), IsMonochrome)
                                 iUpdateArray += 1
                         End Select

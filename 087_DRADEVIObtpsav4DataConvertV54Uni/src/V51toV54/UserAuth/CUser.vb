@@ -30,9 +30,9 @@ Namespace V51toV54.UserAuth
 
             Dim item As DataObjectV51.Device.UserAuth.CUserInfo
             With destList
-                ' The slot search runs only when intStartIndex is below the last index. Otherwise
-                ' nothing is changed and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' The slot search runs only when intStartIndex is at or below the last index.
+                ' Otherwise nothing is changed and 0 is returned.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -58,6 +58,7 @@ Namespace V51toV54.UserAuth
                                     ' position in the slot list. Continuing the example, the first
                                     ' three matching source items land in slots 2, 4 and 5, and 3
                                     ' is returned.
+                                    If cntUpdated >= ixNewDeleted Then Exit For
                                     ConvertItem(item, .Item(arridxNewDeleted(cntUpdated)), oAppOption, IsMonochrome)
                                     cntUpdated += 1
                                 Case Else

@@ -36,7 +36,7 @@ Namespace V53toV30.UserAuth
 
             With destList
                 '開始インデックスよりリストの数が大きい場合
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     '更新対象のIndexを取得
                     For i = intStartIndex To .Count - 1
                         ' Collect, in list order, the positions of destination entries marked
@@ -59,10 +59,11 @@ Namespace V53toV30.UserAuth
                             ' Entries are paired by order. The nth source entry flagged INSERT,
                             ' UPDATE or NOP is written into the nth collected slot. For example,
                             ' slots 3 and 5 take the first and second such source entries, and
-                            ' entries with other flags are skipped. There must be no more such
-                            ' source entries than slots, or arrTarget is indexed past its end.
+                            ' entries with other flags are skipped. The move stops once the
+                            ' slots are used.
                             Select Case objItem.EditFlag
                                 Case ObjV5.Device.Common.CEnumDefine.EEditFlag.Appended, ObjV5.Device.Common.CEnumDefine.EEditFlag.Modified, ObjV5.Device.Common.CEnumDefine.EEditFlag.Registered
+                                    If intIndex >= intNo Then Exit For
                                     CTrack.ConvertItem(objItem, .Item(arrTarget(intIndex)))
                                     intIndex = intIndex + 1
                             End Select

@@ -45,9 +45,9 @@ Public Class CAbbr
         Dim intCountEdit As Integer = 0
 
         With destList
-            ' The comparison is strict, so when intStartIndex is at or past the last index no slot
-            ' is scanned and 0 is returned.
-            If (intStartIndex < (.Count - 1)) Then
+            ' The comparison includes the last index, so only when intStartIndex is past it no
+            ' slot is scanned and 0 is returned.
+            If (intStartIndex <= (.Count - 1)) Then
                 For intLoopIndex = intStartIndex To (.Count - 1)
                     ' Only Delete and Reset slots count as free. Any other flag means the slot
                     ' holds data that must stay.
@@ -81,6 +81,7 @@ Public Class CAbbr
                                     ' The slot is not Nothing, so ConvertItem fills that existing
                                     ' object and it keeps its position in destList. intCountEdit
                                     ' advances only after a slot was actually written.
+                                    If intCountEdit >= intMaxEditCount Then Exit For
                                     ConvertItem(sourceItem, .Item(intEditAbbrIndex(intCountEdit)))
                                     intCountEdit = (intCountEdit + 1)
                                 End If

@@ -33,10 +33,9 @@ Namespace V53toV31.UserAuth
             Dim intVariableCount As Integer = 0
             ' First pass collects the destination slots from intStartIndex on that are flagged
             ' Delete or Update. Second pass writes each source item flagged New_, Delete or Update
-            ' into the next slot, in order. The number of flagged source items must not exceed the
-            ' number of slots, or intIndex is read past its end.
+            ' into the next slot, in order, until the slots are used.
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For index = intStartIndex To .Count - 1
 
                         Select Case .Item(index).EditFlag()
@@ -59,6 +58,7 @@ Namespace V53toV31.UserAuth
                                         V53Common.CEnumDefine.EEditFlag.Deleted, _
                                         V53Common.CEnumDefine.EEditFlag.Modified
 
+                                    If intVariableCount >= intCount Then Exit For
                                     ConvertItem(item, .Item(intIndex(intVariableCount)))
                                     intVariableCount = intVariableCount + 1
                             End Select

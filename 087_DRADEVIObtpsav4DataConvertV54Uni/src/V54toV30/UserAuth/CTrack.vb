@@ -49,7 +49,7 @@ Public Class CTrack
         Dim intLoop As Integer = 0
 
         '-- "Modified"のインデックス抽出ロジック
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex <= destList.Count - 1 Then
             For i = intStartIndex To destList.Count - 1 Step + 1
                 ' Only Modified or Deleted entries from the start index onward are collected as
                 ' overwrite slots, in ascending index order.
@@ -75,6 +75,7 @@ Public Class CTrack
                         , DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified _
                         , DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
                             '-- 既存項目を上書き
+                            If intLoop >= intCount Then Exit For
                             ConvertItem(item, destList.Item(intArr(intLoop)))
                             intLoop += 1
                         Case Else

@@ -52,9 +52,9 @@ Namespace V54toV31.Address
             Dim intCounter As Integer = 0
 
 
-            ' Nothing is done and 0 is returned unless intStartIndex is below the last index; with
-            ' 5 destination entries, a start index of 4 or more returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is done and 0 is returned unless intStartIndex is at or below the last index;
+            ' with 5 destination entries, a start index of 5 or more returns 0.
+            If intStartIndex <= destList.Count - 1 Then
                 '' 宛先アドレス帳が変更された場合インデックス番号を求める
                 For i = intStartIndex To destList.Count - 1
                     ' The CHANGE and DELETE arms are empty on purpose, so they fall through to
@@ -86,12 +86,12 @@ Namespace V54toV31.Address
                             Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                  DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
-                                ' Each eligible source takes the next recorded slot, so the number
-                                ' of eligible sources with these flags must not exceed intCount,
-                                ' or intIndex(intCounter) is out of range. Sources with other
-                                ' flags, or ineligible send modes, use no slot.
+                                ' Each eligible source takes the next recorded slot until all
+                                ' intCount are used. Sources with other flags, or ineligible send
+                                ' modes, use no slot.
                                 If IsEnableSendMode(source) Then
                                     ' 送信モードが"英翻訳"のアドレス帳を書き換える
+                                    If intCounter >= intCount Then Exit For
                                     ConvertItem(source, destList(intIndex(intCounter)))
                                     intCounter = intCounter + 1
                                 End If
