@@ -92,7 +92,7 @@ Namespace SdkLibV42.ComSequence
         ''' <remarks></remarks>
         Public Sub Execute() Implements IComExecutable.Execute
             ' Runs the whole write: WriteDeviceInfo, then on success copies the written parts into
-            ' the result device and saves the cache. Any exception is swallowed, and TaskEnd is
+            ' the result device and saves the cache. Any exception ends it as a failure, and TaskEnd is
             ' always raised.
             Try
                 ''****************************
@@ -147,6 +147,7 @@ Namespace SdkLibV42.ComSequence
                                        m_CryptoKey)
                 End If
             Catch ex As Exception
+                m_ExecuteResult = False
             Finally
                 ''処理バーの終了
                 RaiseEvent TaskEnd()
