@@ -152,11 +152,11 @@ Namespace SdkLibV42.ExecutableTask
                 End If
 
             Catch ex As Exception
-
+                m_ExecuteResult = False
             Finally
 
                 ' TaskEnd is raised in every case, including when an exception was swallowed.
-                ' m_ExecuteResult then holds whatever it was last set to.
+                ' An exception sets m_ExecuteResult to False before this point.
                 RaiseEvent TaskEnd()
 
             End Try
@@ -195,6 +195,7 @@ Namespace SdkLibV42.ExecutableTask
                         progressSuspend()
                         If f.ShowDialog(m_Parent) = Windows.Forms.DialogResult.Cancel Then
                             progressResume()
+                            f.Dispose()
                             'ユーザーキャンセルされた
                             LastError = ESDKLIBERROR.USER_CANCEL
                             Return False
@@ -204,6 +205,7 @@ Namespace SdkLibV42.ExecutableTask
                         ' The dialog's info replaces the task's own, so the retry, every later
                         ' step and the DeviceManagementInfo property see the edited settings.
                         m_DeviceManagementInfo = f.DeviceManagementInfoData
+                        f.Dispose()
                         If Not Connect(m_DeviceManagementInfo) Then
                             'パスワードが誤っている場合のみここに来る
                             'この時点では前項のパスワードチェックにて正しいパスワードが補正されているため
@@ -238,6 +240,7 @@ Namespace SdkLibV42.ExecutableTask
                         '「はい」ボタンの場合、確認されたとする
                         m_DeviceManagementInfo.OpenApiInfo.ConfirmedSsl = True
                     Else
+                        frmSSLWarning.Dispose()
                         'プログレスバーの一時停止を解除
                         progressResume()
                         'ユーザーキャンセルで終了
@@ -262,7 +265,9 @@ Namespace SdkLibV42.ExecutableTask
                     frmSSLNone.ModelName = m_DeviceManagementInfo.ModelName
                     ' Only OK lets the load go on without a certificate; any other result is a
                     ' user cancel.
-                    If frmSSLNone.ShowDialog(m_Parent) = Windows.Forms.DialogResult.OK Then
+                    Dim sslNoneResult = frmSSLNone.ShowDialog(m_Parent)
+                    frmSSLNone.Dispose()
+                    If sslNoneResult = Windows.Forms.DialogResult.OK Then
                         '証明書が利用できない場合
 
                     Else
@@ -300,6 +305,7 @@ Namespace SdkLibV42.ExecutableTask
                     progressSuspend()
                     If f.ShowDialog(m_Parent) = Windows.Forms.DialogResult.Cancel Then
                         progressResume()
+                        f.Dispose()
                         'ユーザーキャンセルされた
                         LastError = ESDKLIBERROR.USER_CANCEL
                         Return False
@@ -308,6 +314,7 @@ Namespace SdkLibV42.ExecutableTask
                     ' This is taken before the loop repeats, so the second Login uses the password
                     ' just entered.
                     m_DeviceManagementInfo = f.DeviceManagementInfo
+                    f.Dispose()
                     'プログレスバーの一時停止を解除
                     progressResume()
                 Next
@@ -398,7 +405,7 @@ Namespace SdkLibV42.ExecutableTask
 
 
             Catch ex As Exception
-
+                m_ErrorCode = IExecutableTask.EErrorCode.FatalError
             Finally
                 Try
                     ' This runs after every Return and after swallowed exceptions, so progress
