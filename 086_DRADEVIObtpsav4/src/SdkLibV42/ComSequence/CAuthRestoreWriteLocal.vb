@@ -112,7 +112,8 @@ Namespace SdkLibV42.ComSequence
             ' Error check
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
-
+                RaiseEvent TakEnd()
+                Return
             End If
 
 

@@ -71,6 +71,8 @@ Namespace SdkLibV42.ComSequence
 
 			If Me.m_targetDevice Is Nothing Then
 				m_ExecuteResult = False
+				RaiseEvent TakEnd()
+				Return
 			End If
 
 			' When counters are not restored, each counter is reset to defaults but keeps AuthNo

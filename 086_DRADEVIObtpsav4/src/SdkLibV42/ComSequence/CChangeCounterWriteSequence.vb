@@ -47,7 +47,11 @@ Namespace SdkLibV42.ComSequence
             Application.DoEvents()
             RaiseEvent NextProgress(10)
 
-            If m_targetDevice Is Nothing Then Me.m_ExecuteResult = False
+            If m_targetDevice Is Nothing Then
+                Me.m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Return
+            End If
             ' The result device starts as a copy of the target. When the write fails, Device
             ' returns this copy with only the parts WriteDeviceInfo already set on it.
             Me.m_ResultDevice = Me.m_targetDevice.Copy
