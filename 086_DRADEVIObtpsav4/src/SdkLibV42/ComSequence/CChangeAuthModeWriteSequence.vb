@@ -131,6 +131,7 @@ Namespace SdkLibV42.ComSequence
                     Dim _errorBox As New CMessageBox()
                     progressResume()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    LastError = CSdkSequence.ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 End If
                 If _auditLogStatus = CSdkSequence.EAuditLogStatus.NearFull Then

@@ -256,6 +256,7 @@ Namespace SdkLibV42.ComSequence
                     ' never left disabled.
                     progressResume()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 ElseIf tLogStatus = EAuditLogStatus.NearFull Then
                     '' ログ満杯間近

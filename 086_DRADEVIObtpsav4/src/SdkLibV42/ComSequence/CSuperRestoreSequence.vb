@@ -525,7 +525,7 @@ Namespace SdkLibV42.ComSequence
                     auditLogMsgBox = New Gui.Utility.CMessageBox
                     progressResume()
                     Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
-
+                    LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     m_result = False
                     Return
                 ElseIf auditLogStatus = EAuditLogStatus.NearFull Then
