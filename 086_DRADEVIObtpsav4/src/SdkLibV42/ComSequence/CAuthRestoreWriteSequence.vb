@@ -342,6 +342,7 @@ Namespace SdkLibV42.ComSequence
 
         If oResult = False Then
           LastError = ESDKLIBERROR.SAVE_BACKUP_ERROR
+          sCryptoFileName = ""
           Return False
         End If
 

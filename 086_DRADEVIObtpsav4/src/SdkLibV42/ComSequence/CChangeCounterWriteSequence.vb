@@ -206,6 +206,7 @@ Namespace SdkLibV42.ComSequence
                 Dim _isbackupDone As Boolean = CBackupDataFactory.SaveWithCryptoTo(backupContainer, strbackupFileName, Me.m_CryptoKey)
                 If _isbackupDone = False Then
                     Me.LastError = ESDKLIBERROR.SAVE_BACKUP_ERROR
+                    strbackupFileName = ""
                     Return False
                 End If
 
