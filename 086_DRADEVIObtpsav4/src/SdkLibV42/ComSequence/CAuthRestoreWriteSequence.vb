@@ -238,6 +238,9 @@ Namespace SdkLibV42.ComSequence
 			RaiseEvent NextProgress(30)
 			If Not Login() Then
 				Me.LastError = ESDKLIBERROR.LOGIN
+				Me.Logout()
+				Me.myLogger.LogFooter(DRADEVIO.bt.psa.v4.SdkLibV42.Logger.CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+				Me.myLogger.Close()
 				Return False
 			ElseIf Me.AFTER_LOGIN_WAIT <> 0 Then
 				Thread.Sleep(Me.AFTER_LOGIN_WAIT)
@@ -252,9 +255,9 @@ Namespace SdkLibV42.ComSequence
 			Try
 
 				' Once inside this Try, every return passes through Finally, which releases the
-				' lock, logs out and closes the log. Failures in connect or login return
-				' before the Try and skip all of that; a failed support-function read logs
-				' out and closes the log itself.
+				' lock, logs out and closes the log. Failures in connect return before the
+				' Try and skip all of that; a failed login or support-function read logs out
+				' and closes the log itself.
 				If Not EnterDeviceLock() Then
 					Me.LastError = ESDKLIBERROR.DEVICE_LOCK
 					Return False

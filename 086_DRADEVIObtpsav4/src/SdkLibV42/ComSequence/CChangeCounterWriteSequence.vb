@@ -97,6 +97,9 @@ Namespace SdkLibV42.ComSequence
 
             If Me.Login() = False Then
                 Me.LastError = ESDKLIBERROR.LOGIN
+                Me.Logout()
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
 
@@ -382,8 +385,8 @@ Namespace SdkLibV42.ComSequence
                 Try
                     ' This block runs for every exit from the Try, including the early Return
                     ' False paths. The returns before the Try (connect, login, support function)
-                    ' skip it, so they release no lock; the support function return logs out
-                    ' and closes the log itself.
+                    ' skip it, so they release no lock; the login and support function returns
+                    ' log out and close the log themselves.
                     If Me.LastError <> ESDKLIBERROR.NO_ERROR Then
                         ' A restore point is recorded only if the failure happened after the
                         ' backup path was set. Earlier failures, such as a conflict check, leave
