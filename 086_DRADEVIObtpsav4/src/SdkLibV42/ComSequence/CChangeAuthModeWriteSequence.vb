@@ -323,6 +323,7 @@ Namespace SdkLibV42.ComSequence
                 ' Group boxes get a Track owner again whenever the new simple track mode is not
                 ' Off. This does not depend on user authentication.
                 If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
+                    CChangeCounterWriteSequence.updateBoxTrackID(m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList, _trackIDLinkTable)
                     _ret = ChangeBoxTypeToGroup(m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList)
                     If Not _ret Then
                         LastError = CSdkSequence.ESDKLIBERROR.BOX_CHANGE_OWNER

@@ -793,7 +793,7 @@ Namespace SdkLibV42.ComSequence
             Next _index
         End Sub
 
-        Private Sub updateBoxTrackID(ByVal oUserBoxList As CUserBoxList, ByVal oLinkHash As Hashtable)
+        Friend Shared Sub updateBoxTrackID(ByVal oUserBoxList As CUserBoxList, ByVal oLinkHash As Hashtable)
             Dim _index As Integer
             Dim _beforeID As String
             For _index = 0 To oUserBoxList.Count - 1
