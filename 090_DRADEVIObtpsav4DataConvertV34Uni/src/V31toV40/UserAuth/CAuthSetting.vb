@@ -238,9 +238,7 @@ Namespace V31toV40.UserAuth
             Dim objV40AuthenticationServerInfo As New v4.DataObjectV40.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With objV40AuthenticationServerInfo
                 .Index = objV30ActiveDirectoryDomainInfo.Index
-                ' Entry is converted with CType directly, not with ChengeBoolean. An empty or
-                ' non-Boolean value therefore throws instead of giving False.
-                .IsEntryInfo = CType(objV30ActiveDirectoryDomainInfo.Entry, Boolean)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(objV30ActiveDirectoryDomainInfo.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain
