@@ -280,9 +280,7 @@ Public Class CAuthSetting
 
         With dataConv
             .Index = source.Index
-            ' CBool throws InvalidCastException when Entry holds text that is neither a Boolean
-            ' nor a number.
-            .IsEntryInfo = CBool(source.Entry)
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

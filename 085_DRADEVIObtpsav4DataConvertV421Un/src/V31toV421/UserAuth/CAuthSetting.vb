@@ -283,7 +283,7 @@ Public Class CAuthSetting
             ' The index and entry flag come from the source row, not from the row's position in
             ' the list.
             .Index = source.Index
-            .IsEntryInfo = source.Entry
+            .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

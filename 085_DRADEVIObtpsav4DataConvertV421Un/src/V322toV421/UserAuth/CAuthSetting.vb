@@ -290,10 +290,7 @@ Namespace V322toV421.UserAuth
                 ' Index comes from the source domain rather than from the entry's position in the
                 ' server list.
                 .Index = source.Index
-                ' Unlike the domain list copy, Entry is converted with CBool here. If Entry holds
-                ' a string that is neither a Boolean nor a numeric literal, CBool throws
-                ' InvalidCastException.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -313,7 +313,7 @@ Public Class CAuthSetting
             .Index = source.Index
             ' The entry flag is taken from the source as is, so blank domain slots stay marked as
             ' not entered.
-            .IsEntryInfo = source.Entry
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

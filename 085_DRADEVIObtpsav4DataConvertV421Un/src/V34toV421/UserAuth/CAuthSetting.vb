@@ -241,8 +241,7 @@ Namespace V34toV421.UserAuth
             Dim dest As New DataObjectV421.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With dest
                 .Index = source.Index
-                ' CType throws InvalidCastException when Entry cannot be converted to Boolean.
-                .IsEntryInfo = CType(source.Entry, Boolean)
+                .IsEntryInfo = UnityToUnity.V34toV421.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

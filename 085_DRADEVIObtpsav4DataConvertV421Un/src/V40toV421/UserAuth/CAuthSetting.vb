@@ -257,9 +257,7 @@ Namespace V40toV421.UserAuth
 			Dim target As New DataObjectV421.Device.UserAuth.Parameter.CAuthenticationServerInfo
 			With target
 				.Index = source.Index
-				' CBool raises InvalidCastException when Entry holds a value it cannot convert,
-				' instead of mapping it to False.
-				.IsEntryInfo = CBool(source.Entry)
+				.IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
 				.ServerType = "ActiveDirectory"
 				.ServerName = source.ActiveDirectoryDomain
 				.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -235,9 +235,7 @@ Namespace V30toV34.UserAuth
             Dim objV34AuthenticationServerInfo As New bt.psa.v4.DataObjectV34.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With objV34AuthenticationServerInfo
                 .Index = objV30ActiveDirectoryDomainInfo.Index
-                ' Entry goes through CBool directly, not ChengeBoolean, so the empty-means-False
-                ' rule does not apply here.
-                .IsEntryInfo = CBool(objV30ActiveDirectoryDomainInfo.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(objV30ActiveDirectoryDomainInfo.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain

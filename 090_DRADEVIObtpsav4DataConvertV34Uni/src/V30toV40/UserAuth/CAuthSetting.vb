@@ -282,7 +282,7 @@ Namespace V30toV40.UserAuth
             objV40AuthenticationServerInfo = New DataObjectV40.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With objV40AuthenticationServerInfo
                 .Index = objV30ActiveDirectoryDomainInfo.Index
-                .IsEntryInfo = CType(objV30ActiveDirectoryDomainInfo.Entry, Boolean)
+                .IsEntryInfo = ChengeBoolean(objV30ActiveDirectoryDomainInfo.Entry)
                 .ServerType = "ActiveDirectory"         'ActiveDirectory
                 .ServerName = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain

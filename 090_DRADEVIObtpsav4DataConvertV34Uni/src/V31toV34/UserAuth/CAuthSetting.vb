@@ -240,7 +240,7 @@ Namespace V31toV34.UserAuth
 
             With objV34AuthenticationServerInfo
                 .Index = objV30ActiveDirectoryDomainInfo.Index
-                .IsEntryInfo = objV30ActiveDirectoryDomainInfo.Entry
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(objV30ActiveDirectoryDomainInfo.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain

@@ -281,7 +281,7 @@ Namespace V322toV34.UserAuth
 
             With dest
                 .Index = source.Index                   'Index
-                .IsEntryInfo = source.Entry             'Entry
+                .IsEntryInfo = DataConvertV34.UnityToUnity.V322toV34.Common.CCommon.ChengeBoolean(source.Entry)             'Entry
                 .ServerType = "ActiveDirectory"                  'ServerType
                 .ServerName = source.ActiveDirectoryDomain           'ServerName
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

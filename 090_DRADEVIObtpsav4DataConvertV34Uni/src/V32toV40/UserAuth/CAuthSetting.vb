@@ -332,7 +332,7 @@ Namespace V32toV40.UserAuth
 
             With objAuthenticationServerInfo
                 .Index = objV30ActiveDirectoryDomainInfo.Index
-                .IsEntryInfo = objV30ActiveDirectoryDomainInfo.Entry
+                .IsEntryInfo = DataConvertV34.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(objV30ActiveDirectoryDomainInfo.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain
                 With .ActiveDirectoryInfo

@@ -337,7 +337,7 @@ Namespace V40toV34.UserAuth
             With serverSetting
                 ' Index comes from the source entry, not from its position in the list.
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
 
