@@ -42,6 +42,7 @@ Namespace V322toV40.Address
                     For Each source As SrcAddress.CAbbr In sourceList
                         Select Case source.EditFlag()
                             Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                                If ret >= destIndex Then Exit For
                                 ConvertItem(source, destList(intIndex(ret)))
                                 ret += 1
                         End Select
