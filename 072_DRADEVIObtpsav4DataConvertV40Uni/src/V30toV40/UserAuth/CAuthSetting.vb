@@ -260,9 +260,7 @@ Public Class CAuthSetting
 
         With objV40AuthenticationServerInfo
             .Index = objV30ActiveDirectoryDomainInfo.Index
-            ' Entry is converted directly, so an empty Entry throws InvalidCastException instead
-            ' of giving False as ChengeBoolean would.
-            .IsEntryInfo = CType(objV30ActiveDirectoryDomainInfo.Entry, Boolean)
+            .IsEntryInfo = CCommon.ChengeBoolean(objV30ActiveDirectoryDomainInfo.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain
 

@@ -287,9 +287,7 @@ Public Class CAuthSetting
 
         With objV40AuthenticationServerInfo
             .Index = objV30ActiveDirectoryDomainInfo.Index
-            ' Entry must be "True", "False" or numeric text, because CBool is used directly here.
-            ' An empty value throws, unlike with ChengeBoolean.
-            .IsEntryInfo = CBool(objV30ActiveDirectoryDomainInfo.Entry)
+            .IsEntryInfo = CCommon.ChengeBoolean(objV30ActiveDirectoryDomainInfo.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain

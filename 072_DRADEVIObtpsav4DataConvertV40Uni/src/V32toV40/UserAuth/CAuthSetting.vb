@@ -261,7 +261,6 @@ Namespace V32toV40.UserAuth
 
         ''' <summary>
         ''' Turns one V32 Active Directory domain into a V40 server entry that keeps its V32 index.
-        ''' Entry goes through CBool, so it must be convertible to Boolean.
         ''' </summary>
         Public Shared Function ConvertList(ByVal objV30ActiveDirectoryDomainInfo As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DataObjectV40.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
@@ -269,7 +268,7 @@ Namespace V32toV40.UserAuth
 
             With objV40AuthenticationServerInfo
                 .Index = objV30ActiveDirectoryDomainInfo.Index
-                .IsEntryInfo = CBool(objV30ActiveDirectoryDomainInfo.Entry)
+                .IsEntryInfo = DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(objV30ActiveDirectoryDomainInfo.Entry)
 
                 .ServerType = "ActiveDirectory"   '新しいディレクトリ登録種類を発生する.
                 .ServerName = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain '旧のディレクトリ登録種類を換える新の属性値を発生する.
