@@ -371,8 +371,7 @@ Namespace V32toV62.UserAuth
             With info62
                 ' Keeps the source's own Index, so these rows are not renumbered after row 1.
                 .Index = source.Index
-                ' Unlike ChengeBoolean, CBool throws InvalidCastException on empty Entry text.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
