@@ -328,7 +328,7 @@ Namespace V34toV53.UserAuth
 			Dim resultInstance As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo = New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 			With resultInstance
 				.Index = source.Index
-				.IsEntryInfo = CBool(source.Entry)
+				.IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
 				.ServerType = "ActiveDirectory"
 				.ServerName = source.ActiveDirectoryDomain
 				.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
