@@ -467,7 +467,7 @@ Namespace V322toV53.UserAuth
                 ' Index and entry state come from the source domain record, unlike the padding
                 ' entries numbered by position.
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -368,9 +368,7 @@ Namespace V30toV50.UserAuth
                 ' The source Index is kept as it is, while the padding in ConvertItem numbers
                 ' placeholders from its own count of added entries.
                 .Index = source.Index
-                ' Entry goes through CBool, so it must hold a value CBool can convert. Otherwise
-                ' an InvalidCastException stops the whole conversion.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

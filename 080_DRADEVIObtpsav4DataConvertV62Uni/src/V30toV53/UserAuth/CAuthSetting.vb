@@ -399,9 +399,7 @@ Namespace V30toV53.UserAuth
             With objCAuthenticationServerInfo
                 ' Index is taken from the source, not from the entry's position in the list.
                 .Index = source.Index
-                ' Unlike ChengeBoolean, this uses CBool directly, so an empty Entry raises
-                ' InvalidCastException instead of giving False.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -405,7 +405,7 @@ Public Class CAuthSetting
         ConvertList = New DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.Parameter.CAuthenticationServerInfo
         With ConvertList
             .Index = source.Index
-            .IsEntryInfo = source.Entry
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -353,9 +353,7 @@ Public Class CAuthSetting
 
         With dest
             .Index = source.Index
-            ' CBool must be able to convert Entry. A value it cannot convert throws and stops the
-            ' whole conversion.
-            .IsEntryInfo = CBool(source.Entry)
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -619,7 +619,7 @@ Namespace V31toV62.UserAuth
                 .Index = source.Index
 
                 'Entry
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = v4.DataConvertV62.UnityToUnity.V31toV62.Common.CCommon.ChengeBoolean(source.Entry)
 
                 '■ServerType
                 '"ActiveDirectory"固定

@@ -395,7 +395,7 @@ Namespace V322toV62.UserAuth
             With retData
                 ' The source domain's own Index is kept, not the slot number the caller counts.
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
