@@ -26,9 +26,7 @@ Namespace V30toV62.UserAuth
 			intCount = 0
 			dim intNext as integer = 0
 			with destList
-				' The scan runs only when the start index is before the last entry. Otherwise
-				' nothing is written and 0 is returned.
-				if ( intStartIndex < .Count - 1 ) then
+				if ( intStartIndex <= .Count - 1 ) then
 					for intIndex = intStartIndex to .Count - 1
 						select case .Item(intIndex).EditFlag
 							case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended

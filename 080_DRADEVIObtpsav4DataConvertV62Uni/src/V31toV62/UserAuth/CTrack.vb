@@ -68,12 +68,13 @@ Public Class CTrack
                         Select Case info.EditFlag
                             ' Flagged source entries pair up with recorded destination positions
                             ' by order: the nth added, modified or deleted source entry updates
-                            ' the entry at intIndexs(n). The source must not hold more flagged
-                            ' entries than cnt, or the array index runs past its bound and throws.
+                            ' the entry at intIndexs(n). Flagged entries beyond cnt are not
+                            ' written.
                             Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' 変換関数呼出し
+                                If intSourceCount >= cnt Then Exit For
                                 CTrack.ConvertItem(info, .Item(intIndexs(intSourceCount)))
 
                                 ' インデックス加算

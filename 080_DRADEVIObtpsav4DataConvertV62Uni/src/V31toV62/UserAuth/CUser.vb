@@ -92,13 +92,14 @@ Namespace V31toV62.UserAuth
                             'レコードの編集フラグが存在するなら、それに順じて
                             Select Case oSourceItem.EditFlag
                                 ' The n-th source record flagged undefined, Add or Modify is
-                                ' written into the n-th collected slot, so such records must not
-                                ' outnumber the collected slots. Records with any other flag are
+                                ' written into the n-th collected slot; such records beyond the
+                                ' collected slots are not written. Records with any other flag are
                                 ' skipped and use no slot. The item ConvertItem returns is not
                                 ' used here.
                                 Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                                     'D→Mの人
                                     'Null以外（ModifyかAdd）なら、変換する
+                                    If intMatchCounter >= intAddCounter Then Exit For
                                     ConvertItem(oSourceItem, .Item(intAddIndex(intMatchCounter)), oAppOption)
                                     'レコードごとに、a_ListのIndex目上げる
                                     intMatchCounter += 1

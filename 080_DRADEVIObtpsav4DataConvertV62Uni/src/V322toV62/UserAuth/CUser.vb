@@ -53,9 +53,7 @@ Namespace V322toV62.UserAuth
             Dim intConvertCount As Integer = 0
             Dim item As DataObjectV322.Device.UserAuth.CUserInfo
             With destList
-                ' Nothing is moved unless intStartIndex is below Count - 1. In that case the
-                ' function returns 0 and destList is left unchanged.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
 
                     ' This collects the positions of destination entries flagged Add or
                     ' MultipleAdd, from intStartIndex onward. These are the free slots that source
@@ -88,6 +86,7 @@ Namespace V322toV62.UserAuth
                                     ' The slot object already in destList is filled in place, so
                                     ' the return value is not needed. Each converted source item
                                     ' uses the next collected slot, in list order.
+                                    If intConvertCount >= intCount Then Exit For
                                     ConvertItem(item, .Item(intIndexList(intConvertCount)), oAppOption)
                                     intConvertCount += 1
 

@@ -69,6 +69,7 @@ Public Class CTrack
                              DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
                             '新規・修正・削除はのみコピー対象とする
                             '（変換元のNORMALは変換先にコピーされている）
+                            If intItemCount >= intCount Then Exit For
                             ConvertItem(itemSource, destList.Item(aintIndex(intItemCount)), IsMonochrome)
                             intItemCount += 1
                         Case Else

@@ -37,9 +37,7 @@ Namespace V34toV62.UserAuth
             Dim intIndCount As Integer = 0
             Dim iIndexDest As Integer = 0
             Dim i As Integer
-            ' Only runs when at least two destination items lie from intStartIndex on; with Count
-            ' 3 and intStartIndex 2 nothing is written and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Collects, in order, the positions of destination items flagged ADD or DELETE;
                 ' only these slots get overwritten, so other destination items keep their values.
                 For i = intStartIndex To destList.Count - 1
@@ -63,6 +61,7 @@ Namespace V34toV62.UserAuth
                             Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If iIndexDest >= intIndCount Then Exit For
                                 ConvertItem(CAppSrcItem, destList(iIndexIgnore(iIndexDest)))
                                 iIndexDest = iIndexDest + 1
                         End Select

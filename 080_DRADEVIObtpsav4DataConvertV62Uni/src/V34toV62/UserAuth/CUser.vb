@@ -41,8 +41,7 @@ Namespace V34toV62.UserAuth
             Dim intIndex As Integer = 0
             With destList
 
-                ' Nothing is moved unless intStartIndex lies before the last index of destList.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intWork = intStartIndex To .Count - 1 Step 1
                         Select Case (.Item(intWork).EditFlag)
                             Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnError _
@@ -62,6 +61,7 @@ Namespace V34toV62.UserAuth
                                     , DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' The converted values are written into the existing slot
                                     ' object, so the return value is not needed here.
+                                    If intIndex >= intAddCount Then Exit For
                                     ConvertItem(Item, .Item(aryAdd(intIndex)), oAppOption)
                                     intIndex = intIndex + 1
                             End Select

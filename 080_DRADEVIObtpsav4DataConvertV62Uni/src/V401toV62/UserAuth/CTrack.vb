@@ -67,6 +67,7 @@ Namespace V401toV62.UserAuth
 						' Each eligible source entry takes the next collected slot, so there must
 						' be no more eligible entries than slots. The slot object is updated in
 						' place rather than replaced.
+						If j >= flgLen Then Exit For
 						CTrack.ConvertItem(sourceItem, destList.Item(flg(j)))
 						j = j + 1
 					Next

@@ -31,9 +31,7 @@ Namespace V40toV62.UserAuth
             Dim arySetCount() As Integer = Nothing
             Dim intSourceCount As Integer = 0
 
-            ' Runs only when intStartIndex is below the last index of destList. Otherwise nothing
-            ' is written and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
 
                 ' Collects the indexes of destination entries flagged Append or Replace, from
                 ' intStartIndex on. Only these slots are overwritten, in order.

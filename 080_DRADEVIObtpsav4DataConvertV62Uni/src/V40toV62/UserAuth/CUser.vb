@@ -47,7 +47,7 @@ Namespace V40toV62.UserAuth
 		Dim intSource As Integer = 0
 				
 		With destList 
-		   If intStartIndex < .Count - 1 Then 
+		   If intStartIndex <= .Count - 1 Then 
 		   
 			  For intDestList = intStartIndex To .Count - 1 
 			  
@@ -69,6 +69,7 @@ Namespace V40toV62.UserAuth
 					' and Add, they go into items 3 and 5 and the function returns 2.
 					Select Case oSource.EditFlag 
 					   Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+						   If intSource >= intCount Then Exit For
 						   ConvertItem(oSource, .Item(oDestCollection(intSource)), oAppOption)
 						   intSource += 1
 					   Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified

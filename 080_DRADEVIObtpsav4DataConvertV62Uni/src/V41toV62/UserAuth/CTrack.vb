@@ -43,9 +43,7 @@ Namespace V41toV62.UserAuth
             Dim sourceItem As DataObjectV41.Device.UserAuth.CTrackInfo
 
             With destList
-                ' Nothing is filled and 0 is returned unless intStartIndex is before the last
-                ' entry, so a start at the last index leaves the list untouched.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     '格納位置の検索
                     For intIndex = intStartIndex To .Count - 1
                         ' Only entries flagged UPDATE or DELETE become slots for reuse; entries

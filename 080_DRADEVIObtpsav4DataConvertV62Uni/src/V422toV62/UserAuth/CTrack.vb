@@ -32,9 +32,7 @@ Public Class CTrack
         Dim i As Integer = 0
         Dim intSourceCount As Integer = 0
         With destList
-            ' Nothing is converted and 0 is returned unless at least two destination items lie at
-            ' or after intStartIndex.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For intCount = intStartIndex To .Count - 1
                     ' Only destination slots flagged Add or Update are collected, in ascending
                     ' index order, as targets to overwrite.
@@ -52,6 +50,7 @@ Public Class CTrack
                     For Each item As UAuthV422.CTrackInfo In sourceList
                         Select Case item.EditFlag
                             Case EnumV422.EEditFlag.Registered, EnumV422.EEditFlag.Appended, EnumV422.EEditFlag.Modified
+                                If intSourceCount >= i Then Exit For
                                 ConvertItem(item, .Item(arrIndex(intSourceCount)), IsMonochrome)
                                 intSourceCount = intSourceCount + 1
                         End Select

@@ -95,14 +95,15 @@ Namespace V42toV62.UserAuth
                     If intDataCount > 0 Then
                         For Each sourceItem As OutDataV42.Device.UserAuth.CUserInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                ' The number of source items with these flags must not exceed
-                                ' intDataCount, since each one takes the next collected index.
+                                ' Each source item with these flags takes the next collected
+                                ' index; items beyond intDataCount are not written.
                                 Case InDataV42.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      InDataV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      InDataV42.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The destination object already exists, so it is changed in
                                     ' place and keeps its position in destList; the return value
                                     ' is not needed.
+                                    If sourceIndex >= intDataCount Then Exit For
                                     ConvertItem(sourceItem, .Item(indexes(sourceIndex)), oAppOption)
                                     sourceIndex += 1
                             End Select

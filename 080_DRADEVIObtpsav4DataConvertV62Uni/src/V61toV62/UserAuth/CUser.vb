@@ -76,6 +76,7 @@ Namespace V61toV62.UserAuth
                                 Case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
                                     'ソース情報の変換、コピー
                                     'fix Bug-8444 modify start
+                                    If intIndex >= intUpdate Then Exit For
                                     DRADEVIO.bt.psa.v4.DataConvertV62.UnityToUnity.V61toV62.UserAuth.CUser.ConvertItem(iSourceUserInfo, .Item(aryUpdateIndex(intIndex)), oAppOption, IsMonochrome)
                                     'fix Bug-8444 modify end
                                     'インクリメント

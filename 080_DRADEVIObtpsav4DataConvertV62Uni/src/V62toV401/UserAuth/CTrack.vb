@@ -40,9 +40,8 @@ Public Class CTrack
         Dim updateStack() As Integer = Nothing
         Dim i As Integer
 
-        ' Only entries from intStartIndex onward are candidates. When intStartIndex is at or past
-        ' the last index, nothing is merged and 0 is returned.
-        If intStartIndex < destList.Count - 1 Then
+        ' Only entries from intStartIndex onward are candidates.
+        If intStartIndex <= destList.Count - 1 Then
 
             ' Collect, in list order, the positions of entries flagged UpdForce or UpdLock; only
             ' these slots receive merged data.

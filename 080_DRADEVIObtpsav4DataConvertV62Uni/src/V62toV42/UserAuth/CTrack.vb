@@ -45,9 +45,7 @@ Namespace V62toV42.UserAuth
 
             'IDから移動先リストのコレクション内のインデックスを取得
             With destList
-                ' Nothing is updated unless intStartIndex is below Count - 1, so a start at the
-                ' last entry or an empty list returns 0.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For id = intStartIndex To .Count - 1
                         Select Case .Item(id).EditFlag
                             Case V42Common.CEnumDefine.EEditFlag.Modified, _
@@ -72,6 +70,7 @@ Namespace V62toV42.UserAuth
                                     ' eAlreadyRegister or eEdit overwrites the nth recorded entry.
                                     ' There must be at least as many recorded entries as matching
                                     ' source items, or indexing past intDestIndex throws.
+                                    If intSourceIndexCount >= intDestIndexCount Then Exit For
                                     ConvertItem(sourceItem, .Item(intDestIndex(intSourceIndexCount)))
                                     intSourceIndexCount += 1
                             End Select

@@ -44,9 +44,7 @@ Public Class CUser
         Dim aryEditPos() As Integer = Nothing
         '開始行から編集する場合
         With destList
-            ' Editing happens only when intStartIndex is below Count - 1. If the start is the last
-            ' row or beyond, no row is touched and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 '編集行を特定する
                 For intLoop = intStartIndex To .Count - 1 Step 1
                     Select Case .Item(intLoop).EditFlag
@@ -64,6 +62,7 @@ Public Class CUser
                     For Each source As DataObjectV62.Device.UserAuth.CUserInfo In sourceList
                         Select Case source.EditFlag
                             Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
+                                If intIndex >= intEditCount Then Exit For
                                 ConvertItem(source, .Item(aryEditPos(intIndex)), oAppOption)
                                 intIndex = intIndex + 1
                         End Select

@@ -52,7 +52,7 @@ Namespace V62toV51.Address
 
             'インデックス番号でチェックを行う
             'その後、配列数作成
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Nothing is changed and 0 is returned unless intStartIndex is below
                 ' destList.Count - 1. A start at the last index or beyond leaves the list
                 ' untouched.
@@ -80,6 +80,7 @@ Namespace V62toV51.Address
                                     ' slots, since each one takes the next slot index. ConvertItem
                                     ' rewrites the slot's fields and its EditFlag from the source
                                     ' item, so the slot's Edited or Add flag is replaced.
+                                    If intMoveCount >= intConvertCount Then Exit For
                                     ConvertItem(sourceItem, destList(intConvertIndexList(intMoveCount)))
                                     ' Counts only the items actually written, and this count is
                                     ' the value returned.

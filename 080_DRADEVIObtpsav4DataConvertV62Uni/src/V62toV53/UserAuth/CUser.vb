@@ -36,9 +36,7 @@ Namespace V62toV53.UserAuth
             Dim intIndex As Integer = 0
 
             With destList
-                ' Runs only when intStartIndex is below Count - 1; otherwise nothing is converted
-                ' and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -59,6 +57,7 @@ Namespace V62toV53.UserAuth
                                 ' map position, so the number of such source entries must not
                                 ' exceed intTargetCount.
                                 Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
+                                    If intIndex >= intTargetCount Then Exit For
                                     ConvertItem(Item, .Item(intTargetIndexMap(intIndex)), oAppOption)
                                     intIndex = intIndex + 1
                             End Select
