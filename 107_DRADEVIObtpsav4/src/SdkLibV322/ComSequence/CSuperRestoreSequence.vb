@@ -318,7 +318,7 @@ Namespace SdkLibV322.ComSequence
                     If (Me.myDialogResult = DialogResult.Cancel) Then
                         Me.progressResume()
                         Me.LastError = ESDKLIBERROR.USER_CANCEL
-                        RaiseEvent TaskEnd()
+                        Return
                     Else
                         Me.m_DeviceManagementInfo = Me.frmAdminPasswordInputView.DeviceManagementInfo
                     End If
@@ -378,7 +378,7 @@ Namespace SdkLibV322.ComSequence
                     If (Me.myDialogResult = DialogResult.Cancel) Then
                         Me.progressResume()
                         Me.LastError = ESDKLIBERROR.USER_CANCEL
-                        RaiseEvent TaskEnd()
+                        Return
                     Else
                         Me.m_DeviceManagementInfo = Me.frmAdminPasswordInputView.DeviceManagementInfo
                     End If
@@ -387,7 +387,7 @@ Namespace SdkLibV322.ComSequence
                     If Not (Me.Login) Then
                         Me.LastError = ESDKLIBERROR.LOGIN
                         Me.m_result = False
-                        RaiseEvent TaskEnd()
+                        Return
                     End If
                 End If
 
@@ -400,7 +400,7 @@ Namespace SdkLibV322.ComSequence
                 If Not (Me.GetDeviceInfo_SupportFunction) Then
                     Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Me.m_result = False
-                    RaiseEvent TaskEnd()
+                    Return
                 End If
 
                 'デバイスのロックを取得する（Super Advanced Op では影響なし。Standard Opではインポート中のスキャンが止まってしまうため）

@@ -341,7 +341,7 @@ Namespace SdkLibV345.ComSequence
                     If myDialogResult = DialogResult.Cancel Then
                         Me.progressResume()
                         Me.LastError = ESDKLIBERROR.USER_CANCEL
-                        RaiseEvent TaskEnd()
+                        Exit Sub
                     Else
                         '   : DeviceManagementInfo ÉvÉçÉpÉeÉBéÊìæ
                         Me.m_DeviceManagementInfo = Me.frmAdminPasswordInputView.DeviceManagementInfo
@@ -425,7 +425,7 @@ Namespace SdkLibV345.ComSequence
                     If myDialogResult = DialogResult.Cancel Then
                         Me.progressResume()
                         Me.LastError = ESDKLIBERROR.USER_CANCEL
-                        RaiseEvent TaskEnd()
+                        Exit Sub
                     Else
                         '   : DeviceManagementInfo ÉvÉçÉpÉeÉBéÊìæ
                         Me.m_DeviceManagementInfo = Me.frmAdminPasswordInputView.DeviceManagementInfo
@@ -436,7 +436,7 @@ Namespace SdkLibV345.ComSequence
                     If Not Me.Login() Then
                         Me.LastError = ESDKLIBERROR.LOGIN
                         m_result = False
-                        RaiseEvent TaskEnd()
+                        Exit Sub
                     End If
                 End If
 
@@ -450,7 +450,7 @@ Namespace SdkLibV345.ComSequence
                 If GetDeviceInfo_SupportFunction() = False Then
                     LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     m_result = False
-                    RaiseEvent TaskEnd()
+                    Exit Sub
                 End If
 
                 '======================================================================
