@@ -82,7 +82,7 @@ Namespace SdkLibV40.Converter
                         ' CInt throws InvalidCastException if AuthNo is not numeric. Only EDIT
                         ' users that already hold a non-zero number get here. They are compared
                         ' with the DeviceDataB02 entry that has the same number.
-                        tmpUserInfoB02 = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(userInfo.AuthUserSetting.AuthNo))
+                        tmpUserInfoB02 = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(userInfo.AuthUserSetting.AuthNo)).Copy
 
                         ' Card, biometric and auth data are blanked on both sides before the
                         ' comparison. A user whose only changes lie in those fields then matches
@@ -198,6 +198,7 @@ Namespace SdkLibV40.Converter
                         sourceUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(targetUserInfo.AuthUserSetting.AuthNo))
                         If sourceUserInfo IsNot Nothing AndAlso _
                            sourceUserInfo.UserAuthData IsNot Nothing AndAlso _
+                           sourceUserInfo.UserAuthData.AuthData IsNot Nothing AndAlso _
                            Not "".Equals(sourceUserInfo.UserAuthData.AuthData) Then
                             ' 生体認証情報が削除されている
                             deleteUserList.Add(targetUserInfo)
@@ -206,6 +207,7 @@ Namespace SdkLibV40.Converter
                         sourceUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(targetUserInfo.AuthUserSetting.AuthNo))
                         If sourceUserInfo IsNot Nothing AndAlso _
                            sourceUserInfo.UserAuthData IsNot Nothing AndAlso _
+                           sourceUserInfo.UserAuthData.AuthData IsNot Nothing AndAlso _
                            Not "".Equals(sourceUserInfo.UserAuthData.AuthData) Then
                             ' 生体認証情報が削除されている
                             deleteUserList.Add(targetUserInfo)
@@ -232,6 +234,7 @@ Namespace SdkLibV40.Converter
                         sourceUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(targetUserInfo.AuthUserSetting.AuthNo))
                         If sourceUserInfo IsNot Nothing AndAlso _
                            sourceUserInfo.UserAuthData IsNot Nothing AndAlso _
+                           sourceUserInfo.UserAuthData.AuthData IsNot Nothing AndAlso _
                            Not "".Equals(sourceUserInfo.UserAuthData.AuthData) Then
                             ' ICカード情報が削除されている
                             deleteUserList.Add(targetUserInfo)
@@ -240,6 +243,7 @@ Namespace SdkLibV40.Converter
                         sourceUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(targetUserInfo.AuthUserSetting.AuthNo))
                         If sourceUserInfo IsNot Nothing AndAlso _
                            sourceUserInfo.UserAuthData IsNot Nothing AndAlso _
+                           sourceUserInfo.UserAuthData.AuthData IsNot Nothing AndAlso _
                            Not "".Equals(sourceUserInfo.UserAuthData.AuthData) Then
                             ' ICカード情報が削除されている
                             deleteUserList.Add(targetUserInfo)
