@@ -24,13 +24,14 @@ Namespace SdkLibV322.PublicInterface
         End Sub
 
         Public Sub Execute()
-            Dim AfterProgress As New SdkLibV322.Gui.FCommonProgress
-            AfterProgress.ComExecutable = m_ComExecutable
-            ' Pending window messages are handled before the modal loop starts.
-            Application.DoEvents()
-            ' ShowDialog blocks until the progress window closes, so read LoadResult and LastError
-            ' only after Execute returns.
-            AfterProgress.ShowDialog()
+            Using AfterProgress As New SdkLibV322.Gui.FCommonProgress
+                AfterProgress.ComExecutable = m_ComExecutable
+                ' Pending window messages are handled before the modal loop starts.
+                Application.DoEvents()
+                ' ShowDialog blocks until the progress window closes, so read LoadResult and LastError
+                ' only after Execute returns.
+                AfterProgress.ShowDialog()
+            End Using
         End Sub
 
         Public ReadOnly Property DeviceManagementInfo() As CDeviceManagementInfo

@@ -29,11 +29,12 @@ Namespace SdkLibV322.PublicInterface
         End Sub
 
         Public Sub Execute()
-            Dim AfterProgress As New SdkLibV322.Gui.FCommonProgress
-            AfterProgress.ComExecutable = m_ComExecutable
-            Application.DoEvents()
-            ' If m_ParentForm is Nothing, this acts like ShowDialog with no owner.
-            AfterProgress.ShowDialog(m_ParentForm)
+            Using AfterProgress As New SdkLibV322.Gui.FCommonProgress
+                AfterProgress.ComExecutable = m_ComExecutable
+                Application.DoEvents()
+                ' If m_ParentForm is Nothing, this acts like ShowDialog with no owner.
+                AfterProgress.ShowDialog(m_ParentForm)
+            End Using
         End Sub
 
         Public ReadOnly Property DeviceManagementInfo() As CDeviceManagementInfo

@@ -25,10 +25,11 @@ Namespace SdkLibV345.PublicInterface
     ''' the owner. DoEvents first lets pending messages run before the modal loop starts.
     ''' </summary>
     Public Sub Execute()
-      Dim fcp As New Gui.FCommonProgress
-      fcp.ComExecutable = m_ComExecutable
-      System.Windows.Forms.Application.DoEvents()
-      fcp.ShowDialog()
+      Using fcp As New Gui.FCommonProgress
+        fcp.ComExecutable = m_ComExecutable
+        System.Windows.Forms.Application.DoEvents()
+        fcp.ShowDialog()
+      End Using
     End Sub
 
     Public ReadOnly Property DeviceManagementInfo() As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
