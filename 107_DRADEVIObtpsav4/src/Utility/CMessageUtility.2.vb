@@ -107,7 +107,7 @@ Namespace Utility
 
                             'Get TotalCounterList 
                             'for ver3.2.2
-                            RootNode = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterList")
+                            RootNode = Node.SelectSingleNode("TotalCounterList")
                             If RootNode IsNot Nothing Then
                                 ' The old list is dropped and rebuilt only when the message
                                 ' carries this list element. When it is absent, the counters
@@ -116,7 +116,7 @@ Namespace Utility
                                 .TotalCounterList = New CTypeCounterCollection()
 
                                 ' TypeCounter loop
-                                CounterNodeList = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/TotalCounterList/Counter")
+                                CounterNodeList = Node.SelectNodes("TotalCounterList/Counter")
                                 counterLoop = 0
                                 For Each nodeVal As XmlNode In CounterNodeList
                                     typeCounterObj = New CTypeCounter
@@ -125,8 +125,8 @@ Namespace Utility
                                     ' go into one object. Each Counter therefore needs exactly one
                                     ' non-empty Type and one non-empty Count, or later entries
                                     ' pair wrongly or the call fails.
-                                    typeCounterObj.CounterType = nodeVal.SelectNodes("//TrackCounterList/TrackCounter/TotalCounterList/Counter/Type/text()", mgr).Item(counterLoop).Value
-                                    typeCounterObj.Count = nodeVal.SelectNodes("//TrackCounterList/TrackCounter/TotalCounterList/Counter/Count/text()", mgr).Item(counterLoop).Value
+                                    typeCounterObj.CounterType = Node.SelectNodes("TotalCounterList/Counter/Type/text()", mgr).Item(counterLoop).Value
+                                    typeCounterObj.Count = Node.SelectNodes("TotalCounterList/Counter/Count/text()", mgr).Item(counterLoop).Value
                                     .TotalCounterList.Add(typeCounterObj)
                                     counterLoop += 1
 
@@ -135,19 +135,19 @@ Namespace Utility
 
                             'Get CopyCounterList 
                             'for ver3.2.2
-                            RootNode = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/CopyCounterList")
+                            RootNode = Node.SelectSingleNode("CopyCounterList")
                             If RootNode IsNot Nothing Then
                                 .CopyCounterList = Nothing
                                 .CopyCounterList = New CTypeCounterCollection()
 
                                 ' TypeCounter loop
-                                CounterNodeList = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/CopyCounterList/Counter")
+                                CounterNodeList = Node.SelectNodes("CopyCounterList/Counter")
                                 counterLoop = 0
                                 For Each nodeVal As XmlNode In CounterNodeList
 
                                     typeCounterObj = New CTypeCounter
-                                    typeCounterObj.CounterType = nodeVal.SelectNodes("//TrackCounterList/TrackCounter/CopyCounterList/Counter/Type/text()", mgr).Item(counterLoop).Value
-                                    typeCounterObj.Count = nodeVal.SelectNodes("//TrackCounterList/TrackCounter/CopyCounterList/Counter/Count/text()", mgr).Item(counterLoop).Value
+                                    typeCounterObj.CounterType = Node.SelectNodes("CopyCounterList/Counter/Type/text()", mgr).Item(counterLoop).Value
+                                    typeCounterObj.Count = Node.SelectNodes("CopyCounterList/Counter/Count/text()", mgr).Item(counterLoop).Value
                                     .CopyCounterList.Add(typeCounterObj)
                                     counterLoop += 1
 
@@ -156,18 +156,18 @@ Namespace Utility
 
                             'Get PrintCounterList 
                             'for ver3.2.2
-                            RootNode = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/PrintCounterList")
+                            RootNode = Node.SelectSingleNode("PrintCounterList")
                             If RootNode IsNot Nothing Then
                                 .PrintCounterList = Nothing
                                 .PrintCounterList = New CTypeCounterCollection()
 
                                 ' TypeCounter loop
-                                CounterNodeList = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/PrintCounterList/Counter")
+                                CounterNodeList = Node.SelectNodes("PrintCounterList/Counter")
                                 counterLoop = 0
                                 For Each nodeVal As XmlNode In CounterNodeList
                                     typeCounterObj = New CTypeCounter
-                                    typeCounterObj.CounterType = nodeVal.SelectNodes("//TrackCounterList/TrackCounter/PrintCounterList/Counter/Type/text()", mgr).Item(counterLoop).Value
-                                    typeCounterObj.Count = nodeVal.SelectNodes("//TrackCounterList/TrackCounter/PrintCounterList/Counter/Count/text()", mgr).Item(counterLoop).Value
+                                    typeCounterObj.CounterType = Node.SelectNodes("PrintCounterList/Counter/Type/text()", mgr).Item(counterLoop).Value
+                                    typeCounterObj.Count = Node.SelectNodes("PrintCounterList/Counter/Count/text()", mgr).Item(counterLoop).Value
                                     .PrintCounterList.Add(typeCounterObj)
                                     counterLoop += 1
 
@@ -176,18 +176,18 @@ Namespace Utility
 
                             'Get ScanFaxCounterList 
                             'for ver3.2.2
-                            RootNode = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/ScanFaxCounterList")
+                            RootNode = Node.SelectSingleNode("ScanFaxCounterList")
                             If RootNode IsNot Nothing Then
                                 .ScanFaxCounterList = Nothing
                                 .ScanFaxCounterList = New CTypeCounterCollection()
 
                                 ' TypeCounter loop
-                                CounterNodeList = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/ScanFaxCounterList/Counter")
+                                CounterNodeList = Node.SelectNodes("ScanFaxCounterList/Counter")
                                 counterLoop = 0
                                 For Each nodeVal As XmlNode In CounterNodeList
                                     typeCounterObj = New CTypeCounter
-                                    typeCounterObj.CounterType = nodeVal.SelectNodes("//TrackCounterList/TrackCounter/ScanFaxCounterList/Counter/Type/text()", mgr).Item(counterLoop).Value
-                                    typeCounterObj.Count = nodeVal.SelectNodes("//TrackCounterList/TrackCounter/ScanFaxCounterList/Counter/Count/text()", mgr).Item(counterLoop).Value
+                                    typeCounterObj.CounterType = Node.SelectNodes("ScanFaxCounterList/Counter/Type/text()", mgr).Item(counterLoop).Value
+                                    typeCounterObj.Count = Node.SelectNodes("ScanFaxCounterList/Counter/Count/text()", mgr).Item(counterLoop).Value
                                     .ScanFaxCounterList.Add(typeCounterObj)
                                     counterLoop += 1
 

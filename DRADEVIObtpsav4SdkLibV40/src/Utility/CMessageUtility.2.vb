@@ -102,7 +102,7 @@ Namespace Utility
 
                     If flagTrackID Then
                         Dim trackCounter As MFP.Device.UserAuth.Parameter.CTrackCounter = trackLst(iRow).TrackCounter
-                        xnd = xdoc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterList")
+                        xnd = xndSub01.SelectSingleNode("TotalCounterList")
                         If Not xnd Is Nothing Then
                             ' The list is rebuilt rather than appended to, so counters from an
                             ' earlier message are dropped. When the section is absent, the old
@@ -110,7 +110,7 @@ Namespace Utility
                             trackCounter.TotalCounterList = Nothing
                             trackCounter.TotalCounterList = New WELTAREL_Core.Device.UserAuth.Parameter.CTypeCounterCollection
 
-                            xnlColumnList2 = xdoc.SelectNodes("//TrackCounterList/TrackCounter/TotalCounterList/Counter")
+                            xnlColumnList2 = xndSub01.SelectNodes("TotalCounterList/Counter")
                             iCol = 0
                             For Each xnl_Elem2 In xnlColumnList2
                                 xndSub02 = xnl_Elem2
@@ -119,26 +119,26 @@ Namespace Utility
                                 ' Counter must carry both with text, or the pairing shifts. If a
                                 ' node runs out, Item returns Nothing and the call ends in the
                                 ' Catch.
-                                counter.CounterType = xndSub02.SelectNodes("//TrackCounterList/TrackCounter/TotalCounterList/Counter/Type/text()", xnsManager).Item(iCol).Value
-                                counter.Count = xndSub02.SelectNodes("//TrackCounterList/TrackCounter/TotalCounterList/Counter/Count/text()", xnsManager).Item(iCol).Value
+                                counter.CounterType = xndSub01.SelectNodes("TotalCounterList/Counter/Type/text()", xnsManager).Item(iCol).Value
+                                counter.Count = xndSub01.SelectNodes("TotalCounterList/Counter/Count/text()", xnsManager).Item(iCol).Value
 
                                 trackCounter.TotalCounterList.Add(counter)
                                 iCol = iCol + 1
                             Next
                         End If
 
-                        xnd = xdoc.SelectSingleNode("//TrackCounterList/TrackCounter/CopyCounterList")
+                        xnd = xndSub01.SelectSingleNode("CopyCounterList")
                         If Not xnd Is Nothing Then
                             trackCounter.CopyCounterList = Nothing
                             trackCounter.CopyCounterList = New WELTAREL_Core.Device.UserAuth.Parameter.CTypeCounterCollection
 
-                            xnlColumnList2 = xdoc.SelectNodes("//TrackCounterList/TrackCounter/CopyCounterList/Counter")
+                            xnlColumnList2 = xndSub01.SelectNodes("CopyCounterList/Counter")
                             iCol = 0
                             For Each xnl_Elem2 In xnlColumnList2
                                 xndSub03 = xnl_Elem2
                                 counter = New WELTAREL_Core.Device.UserAuth.Parameter.CTypeCounter
-                                counter.CounterType = xndSub03.SelectNodes("//TrackCounterList/TrackCounter/CopyCounterList/Counter/Type/text()", xnsManager).Item(iCol).Value
-                                counter.Count = xndSub03.SelectNodes("//TrackCounterList/TrackCounter/CopyCounterList/Counter/Count/text()", xnsManager).Item(iCol).Value
+                                counter.CounterType = xndSub01.SelectNodes("CopyCounterList/Counter/Type/text()", xnsManager).Item(iCol).Value
+                                counter.Count = xndSub01.SelectNodes("CopyCounterList/Counter/Count/text()", xnsManager).Item(iCol).Value
 
                                 trackCounter.CopyCounterList.Add(counter)
                                 iCol = iCol + 1
@@ -146,18 +146,18 @@ Namespace Utility
 
                         End If
 
-                        xnd = xdoc.SelectSingleNode("//TrackCounterList/TrackCounter/PrintCounterList")
+                        xnd = xndSub01.SelectSingleNode("PrintCounterList")
                         If Not xnd Is Nothing Then
                             trackCounter.PrintCounterList = Nothing
                             trackCounter.PrintCounterList = New WELTAREL_Core.Device.UserAuth.Parameter.CTypeCounterCollection
 
-                            xnlColumnList2 = xdoc.SelectNodes("//TrackCounterList/TrackCounter/PrintCounterList/Counter")
+                            xnlColumnList2 = xndSub01.SelectNodes("PrintCounterList/Counter")
                             iCol = 0
                             For Each xnl_Elem2 In xnlColumnList2
                                 xndSub04 = xnl_Elem2
                                 counter = New WELTAREL_Core.Device.UserAuth.Parameter.CTypeCounter
-                                counter.CounterType = xndSub04.SelectNodes("//TrackCounterList/TrackCounter/PrintCounterList/Counter/Type/text()", xnsManager).Item(iCol).Value
-                                counter.Count = xndSub04.SelectNodes("//TrackCounterList/TrackCounter/PrintCounterList/Counter/Count/text()", xnsManager).Item(iCol).Value
+                                counter.CounterType = xndSub01.SelectNodes("PrintCounterList/Counter/Type/text()", xnsManager).Item(iCol).Value
+                                counter.Count = xndSub01.SelectNodes("PrintCounterList/Counter/Count/text()", xnsManager).Item(iCol).Value
 
                                 trackCounter.PrintCounterList.Add(counter)
                                 iCol = iCol + 1
@@ -165,18 +165,18 @@ Namespace Utility
 
                         End If
 
-                        xnd = xdoc.SelectSingleNode("//TrackCounterList/TrackCounter/ScanFaxCounterList")
+                        xnd = xndSub01.SelectSingleNode("ScanFaxCounterList")
                         If Not xnd Is Nothing Then
                             trackCounter.ScanFaxCounterList = Nothing
                             trackCounter.ScanFaxCounterList = New WELTAREL_Core.Device.UserAuth.Parameter.CTypeCounterCollection
 
-                            xnlColumnList2 = xdoc.SelectNodes("//TrackCounterList/TrackCounter/ScanFaxCounterList/Counter")
+                            xnlColumnList2 = xndSub01.SelectNodes("ScanFaxCounterList/Counter")
                             iCol = 0
                             For Each xnl_Elem2 In xnlColumnList2
                                 xndSub05 = xnl_Elem2
                                 counter = New WELTAREL_Core.Device.UserAuth.Parameter.CTypeCounter
-                                counter.CounterType = xndSub05.SelectNodes("//TrackCounterList/TrackCounter/ScanFaxCounterList/Counter/Type/text()", xnsManager).Item(iCol).Value
-                                counter.Count = xndSub05.SelectNodes("//TrackCounterList/TrackCounter/ScanFaxCounterList/Counter/Count/text()", xnsManager).Item(iCol).Value
+                                counter.CounterType = xndSub01.SelectNodes("ScanFaxCounterList/Counter/Type/text()", xnsManager).Item(iCol).Value
+                                counter.Count = xndSub01.SelectNodes("ScanFaxCounterList/Counter/Count/text()", xnsManager).Item(iCol).Value
 
                                 trackCounter.ScanFaxCounterList.Add(counter)
                                 iCol = iCol + 1
