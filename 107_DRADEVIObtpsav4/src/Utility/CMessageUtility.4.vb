@@ -466,15 +466,15 @@ Partial Public Class CMessageUtility
                 Return False
             Else
 
-                myXmlNode = currentXmlDoc.SelectSingleNode("//System/KeyMode")
+                myXmlNode = currentXmlDoc.SelectSingleNode("//System/KeyMode/text()")
                 If myXmlNode IsNot Nothing Then
                     SystemPermanentSetting.KeyMode = myXmlNode.Value
                 End If
-                myXmlNode = currentXmlDoc.SelectSingleNode("//System/DeviceNameAddrSetting/Address")
+                myXmlNode = currentXmlDoc.SelectSingleNode("//System/DeviceNameAddrSetting/Address/text()")
                 If myXmlNode IsNot Nothing Then
                     SystemPermanentSetting.DeviceNameAddrSetting.Address = myXmlNode.Value
                 End If
-                myXmlNode = currentXmlDoc.SelectSingleNode("//System/DeviceNameAddrSetting/Name")
+                myXmlNode = currentXmlDoc.SelectSingleNode("//System/DeviceNameAddrSetting/Name/text()")
                 If myXmlNode IsNot Nothing Then
                     SystemPermanentSetting.DeviceNameAddrSetting.Name = myXmlNode.Value
                 End If

@@ -445,17 +445,17 @@ Namespace Utility
 
                 ' Every System value is optional. The routine returns True even when System has
                 ' none of these children.
-                xmlnode = xmlDoc.SelectSingleNode("//System/KeyMode")
+                xmlnode = xmlDoc.SelectSingleNode("//System/KeyMode/text()")
                 If xmlnode IsNot Nothing Then
                     SystemPermanentSetting.KeyMode = xmlnode.Value
                 End If
 
-                xmlnode = xmlDoc.SelectSingleNode("//System/DeviceNameAddrSetting/Address")
+                xmlnode = xmlDoc.SelectSingleNode("//System/DeviceNameAddrSetting/Address/text()")
                 If xmlnode IsNot Nothing Then
                     SystemPermanentSetting.DeviceNameAddrSetting.Address = xmlnode.Value
                 End If
 
-                xmlnode = xmlDoc.SelectSingleNode("//System/DeviceNameAddrSetting/Name")
+                xmlnode = xmlDoc.SelectSingleNode("//System/DeviceNameAddrSetting/Name/text()")
                 If xmlnode IsNot Nothing Then
                     SystemPermanentSetting.DeviceNameAddrSetting.Name = xmlnode.Value
                 End If
