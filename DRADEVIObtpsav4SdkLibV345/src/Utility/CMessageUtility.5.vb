@@ -455,11 +455,11 @@ Namespace Utility
                 ' an absent one leaves the caller's field unchanged.
                 AdfStatus.Type = xmldoc.SelectSingleNode("//Adf/Type/text()", xns).Value
                 NodeComponent = xmldoc.SelectSingleNode("//Adf/Open")
-                If NodeComponent IsNot Nothing Then AdfStatus.Open = NodeComponent.Value
+                If NodeComponent IsNot Nothing Then AdfStatus.Open = NodeComponent.InnerText
                 NodeComponent = xmldoc.SelectSingleNode("//Adf/PaperExist")
-                If NodeComponent IsNot Nothing Then AdfStatus.PaperExist = NodeComponent.Value
+                If NodeComponent IsNot Nothing Then AdfStatus.PaperExist = NodeComponent.InnerText
                 NodeComponent = xmldoc.SelectSingleNode("//Adf/TemporaryRescue")
-                If NodeComponent IsNot Nothing Then AdfStatus.TemporaryRescue = NodeComponent.Value
+                If NodeComponent IsNot Nothing Then AdfStatus.TemporaryRescue = NodeComponent.InnerText
                 Return True
             Catch ex As Exception
                 NodeComponent = Nothing
@@ -571,9 +571,9 @@ Namespace Utility
                 ' when absent.
                 Hdd.Exist = xmldoc.SelectSingleNode("//Hdd/Exist/text()", xns).Value
                 NodeComponent = xmldoc.SelectSingleNode("//Hdd/Status")
-                If NodeComponent IsNot Nothing Then Hdd.Status = NodeComponent.Value
+                If NodeComponent IsNot Nothing Then Hdd.Status = NodeComponent.InnerText
                 NodeComponent = xmldoc.SelectSingleNode("//Hdd/TemporaryRescue")
-                If NodeComponent IsNot Nothing Then Hdd.TemporaryRescue = NodeComponent.Value
+                If NodeComponent IsNot Nothing Then Hdd.TemporaryRescue = NodeComponent.InnerText
 
                 Return True
             Catch ex As Exception
