@@ -68,15 +68,13 @@ Partial Public Class CMessageUtility
             CounterInfo.TotalCounterInfoList = Nothing
             CounterInfo.TotalCounterInfoList = New Device.AdminInfo.Counter.CTotalCounterInfoList
             For Each child As XmlNode In xmllist
-                ' The paths on the next two lines start with "//", so they search the whole
-                ' document, not child. Item(i) pairs the i-th Type and Count in the document with
-                ' the i-th TotalCounter. For example, with three TotalCounter elements where the
-                ' second lacks Type, entry two gets the third one's Type. Item(2) is then Nothing,
-                ' .Value throws, and the function returns False.
+                ' The paths on the next two lines are relative to child, so each TotalCounter
+                ' reads its own Type and Count. A missing one gives Nothing, .Value throws, and the
+                ' function returns False.
                 totalCounter = New Device.AdminInfo.Counter.Parameter.CTotalCounterInfo
                 '2015/04/14:PSA対応(Major)
-                totalCounter.Type = child.SelectNodes("//TotalCounter/Type/text()", xnsmgr).Item(i).Value
-                totalCounter.Count = child.SelectNodes("//TotalCounter/Count/text()", xnsmgr).Item(i).Value
+                totalCounter.Type = child.SelectSingleNode("Type/text()", xnsmgr).Value
+                totalCounter.Count = child.SelectSingleNode("Count/text()", xnsmgr).Value
                 CounterInfo.TotalCounterInfoList.Add(totalCounter)
                 i = i + 1
             Next
@@ -95,8 +93,8 @@ Partial Public Class CMessageUtility
             For Each child As XmlNode In xmllist
                 copyCounter = New Device.AdminInfo.Counter.Parameter.CCopyCounterInfo
                 '2015/04/14:PSA対応(Major)
-                copyCounter.Type = child.SelectNodes("//CopyCounter/Type/text()", xnsmgr).Item(i).Value
-                copyCounter.Count = child.SelectNodes("//CopyCounter/Count/text()", xnsmgr).Item(i).Value
+                copyCounter.Type = child.SelectSingleNode("Type/text()", xnsmgr).Value
+                copyCounter.Count = child.SelectSingleNode("Count/text()", xnsmgr).Value
                 CounterInfo.CopyCounterInfoList.Add(copyCounter)
                 i = i + 1
             Next
@@ -114,8 +112,8 @@ Partial Public Class CMessageUtility
             For Each child As XmlNode In xmllist
                 printCounter = New Device.AdminInfo.Counter.Parameter.CPrintCounterInfo
                 '2015/04/14:PSA対応(Major)
-                printCounter.Type = child.SelectNodes("//PrintCounter/Type/text()", xnsmgr).Item(i).Value
-                printCounter.Count = child.SelectNodes("//PrintCounter/Count/text()", xnsmgr).Item(i).Value
+                printCounter.Type = child.SelectSingleNode("Type/text()", xnsmgr).Value
+                printCounter.Count = child.SelectSingleNode("Count/text()", xnsmgr).Value
                 CounterInfo.PrintCounterInfoList.Add(printCounter)
                 i = i + 1
             Next
@@ -133,8 +131,8 @@ Partial Public Class CMessageUtility
             For Each child As XmlNode In xmllist
                 scanfaxCounter = New Device.AdminInfo.Counter.Parameter.CScanFaxCounterInfo
                 '2015/04/14:PSA対応(Major)
-                scanfaxCounter.Type = child.SelectNodes("//ScanFaxCounter/Type/text()", xnsmgr).Item(i).Value
-                scanfaxCounter.Count = child.SelectNodes("//ScanFaxCounter/Count/text()", xnsmgr).Item(i).Value
+                scanfaxCounter.Type = child.SelectSingleNode("Type/text()", xnsmgr).Value
+                scanfaxCounter.Count = child.SelectSingleNode("Count/text()", xnsmgr).Value
                 CounterInfo.ScanFaxCounterInfoList.Add(scanfaxCounter)
                 i = i + 1
             Next
@@ -192,14 +190,14 @@ Partial Public Class CMessageUtility
             CounterInfo.DetailCounterInfo.BySizeCounterInfoList = Nothing
             CounterInfo.DetailCounterInfo.BySizeCounterInfoList = New Device.AdminInfo.Counter.Parameter.CBySizeCounterInfoList
             For Each child In xmllist
-                ' PaperType, Index, Count and SizeCode are paired by position across the whole
-                ' document, so each BySizeCounterInfo must carry all four.
+                ' PaperType, Index, Count and SizeCode are read from this BySizeCounterInfo, which
+                ' must carry all four.
                 counter = New Device.AdminInfo.Counter.Parameter.CBySizeCounterInfo
                 '2015/04/14:PSA対応(Major) Start --->>>
-                counter.PaperType = child.SelectNodes("//BySizeCounterInfo/PaperType/text()", xnsmgr).Item(i).Value
-                counter.Index = child.SelectNodes("//BySizeCounterInfo/Index/text()", xnsmgr).Item(i).Value
-                counter.Count = child.SelectNodes("//BySizeCounterInfo/Count/text()", xnsmgr).Item(i).Value
-                counter.SizeCode = child.SelectNodes("//BySizeCounterInfo/SizeCode/text()", xnsmgr).Item(i).Value
+                counter.PaperType = child.SelectSingleNode("PaperType/text()", xnsmgr).Value
+                counter.Index = child.SelectSingleNode("Index/text()", xnsmgr).Value
+                counter.Count = child.SelectSingleNode("Count/text()", xnsmgr).Value
+                counter.SizeCode = child.SelectSingleNode("SizeCode/text()", xnsmgr).Value
                 '2015/04/14:PSA対応(Major) End <<<---
                 CounterInfo.DetailCounterInfo.BySizeCounterInfoList.Add(counter)
                 i = i + 1
@@ -260,12 +258,12 @@ Partial Public Class CMessageUtility
             For Each child As XmlNode In xmllist
                 counter = New Device.AdminInfo.Comsumable.CConsumable
                 '2015/04/14:PSA対応(Major) Start --->>>
-                counter.Color = isNullStr(child.SelectNodes("//Consumable/Color/text()", xnsmgr).Item(i))
-                counter.Name = isNullStr(child.SelectNodes("//Consumable/Name/text()", xnsmgr).Item(i))
-                counter.Type = isNullStr(child.SelectNodes("//Consumable/Type/text()", xnsmgr).Item(i))
+                counter.Color = isNullStr(child.SelectSingleNode("Color/text()", xnsmgr))
+                counter.Name = isNullStr(child.SelectSingleNode("Name/text()", xnsmgr))
+                counter.Type = isNullStr(child.SelectSingleNode("Type/text()", xnsmgr))
                 '2015/05/11 PSA対応(GetConsumableInfo) Start --->>>
-                counter.CurrentLevel.LevelPer = isNullStr(child.SelectNodes("//Consumable/CurrentLevel/LevelPer/text()", xnsmgr).Item(i))
-                counter.CurrentLevel.LevelState = isNullStr(child.SelectNodes("//Consumable/CurrentLevel/LevelState/text()", xnsmgr).Item(i))
+                counter.CurrentLevel.LevelPer = isNullStr(child.SelectSingleNode("CurrentLevel/LevelPer/text()", xnsmgr))
+                counter.CurrentLevel.LevelState = isNullStr(child.SelectSingleNode("CurrentLevel/LevelState/text()", xnsmgr))
                 '2015/05/11 PSA対応(GetConsumableInfo) End <<<---
                 '2015/04/14:PSA対応(Major) End <<<---
                 ConsumableList.Add(counter.Copy)

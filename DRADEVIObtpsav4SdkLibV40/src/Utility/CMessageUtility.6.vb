@@ -63,13 +63,11 @@ Partial Public Class CMessageUtility
                 For Each appNode In TmpNodeList
                     TotalCounterInfo = New MFP.Device.AdminInfo.Counter.Parameter.CTotalCounterInfo
 
-                    ' Both paths start with "//", so they search the whole document, not just
-                    ' appNode. Entry i takes the i-th Type and the i-th Count in document order.
-                    ' Every TotalCounter must carry both children. Otherwise values pair with the
-                    ' wrong entry, and the last Item(i) returns Nothing, so .Value throws and the
-                    ' function returns False.
-                    TotalCounterInfo.Type = appNode.SelectNodes("//TotalCounter/Type/text()", Mng).Item(i).Value
-                    TotalCounterInfo.Count = appNode.SelectNodes("//TotalCounter/Count/text()", Mng).Item(i).Value
+                    ' Both paths are relative to appNode, so each entry reads its own Type and
+                    ' Count. A TotalCounter without either child gives Nothing, so .Value throws
+                    ' and the function returns False.
+                    TotalCounterInfo.Type = appNode.SelectSingleNode("Type/text()", Mng).Value
+                    TotalCounterInfo.Count = appNode.SelectSingleNode("Count/text()", Mng).Value
 
                     CounterInfo.TotalCounterInfoList.Add(TotalCounterInfo)
 
@@ -93,10 +91,10 @@ Partial Public Class CMessageUtility
                 For Each appNode In TmpNodeList
                     CopyCounterInfo = New MFP.Device.AdminInfo.Counter.Parameter.CCopyCounterInfo
 
-                    ' Same rule as the TotalCounter block: the i-th CopyCounter takes the i-th
-                    ' Type and Count found anywhere in the document.
-                    CopyCounterInfo.Type = appNode.SelectNodes("//CopyCounter/Type/text()", Mng).Item(i).Value
-                    CopyCounterInfo.Count = appNode.SelectNodes("//CopyCounter/Count/text()", Mng).Item(i).Value
+                    ' Same rule as the TotalCounter block: each CopyCounter reads its own Type
+                    ' and Count.
+                    CopyCounterInfo.Type = appNode.SelectSingleNode("Type/text()", Mng).Value
+                    CopyCounterInfo.Count = appNode.SelectSingleNode("Count/text()", Mng).Value
 
                     CounterInfo.CopyCounterInfoList.Add(CopyCounterInfo)
 
@@ -119,10 +117,9 @@ Partial Public Class CMessageUtility
                 For Each appNode In TmpNodeList
                     PrintCounterInfo = New MFP.Device.AdminInfo.Counter.Parameter.CPrintCounterInfo
 
-                    ' Same rule: each PrintCounter needs both Type and Count, or later entries
-                    ' take their neighbours' values.
-                    PrintCounterInfo.Type = appNode.SelectNodes("//PrintCounter/Type/text()", Mng).Item(i).Value
-                    PrintCounterInfo.Count = appNode.SelectNodes("//PrintCounter/Count/text()", Mng).Item(i).Value
+                    ' Same rule: each PrintCounter reads its own Type and Count.
+                    PrintCounterInfo.Type = appNode.SelectSingleNode("Type/text()", Mng).Value
+                    PrintCounterInfo.Count = appNode.SelectSingleNode("Count/text()", Mng).Value
 
                     CounterInfo.PrintCounterInfoList.Add(PrintCounterInfo)
 
@@ -145,10 +142,9 @@ Partial Public Class CMessageUtility
                 For Each appNode In TmpNodeList
                     ScanFaxCounterInfo = New MFP.Device.AdminInfo.Counter.Parameter.CScanFaxCounterInfo
 
-                    ' Same rule: each ScanFaxCounter needs both Type and Count, or later entries
-                    ' take their neighbours' values.
-                    ScanFaxCounterInfo.Type = appNode.SelectNodes("//ScanFaxCounter/Type/text()", Mng).Item(i).Value
-                    ScanFaxCounterInfo.Count = appNode.SelectNodes("//ScanFaxCounter/Count/text()", Mng).Item(i).Value
+                    ' Same rule: each ScanFaxCounter reads its own Type and Count.
+                    ScanFaxCounterInfo.Type = appNode.SelectSingleNode("Type/text()", Mng).Value
+                    ScanFaxCounterInfo.Count = appNode.SelectSingleNode("Count/text()", Mng).Value
 
                     CounterInfo.ScanFaxCounterInfoList.Add(ScanFaxCounterInfo)
 
@@ -196,13 +192,11 @@ Partial Public Class CMessageUtility
                 For Each appNode In TmpNodeList
                     BySizeCounterInfo = New MFP.Device.AdminInfo.Counter.Parameter.CBySizeCounterInfo
 
-                    ' Four values are matched by position across the whole document. If the second
-                    ' entry lacks Index, it takes the third entry's Index, and the read for the
-                    ' last entry gets Nothing and throws.
-                    BySizeCounterInfo.PaperType = appNode.SelectNodes("//BySizeCounterInfo/PaperType/text()", Mng).Item(i).Value
-                    BySizeCounterInfo.Index = appNode.SelectNodes("//BySizeCounterInfo/Index/text()", Mng).Item(i).Value
-                    BySizeCounterInfo.Count = appNode.SelectNodes("//BySizeCounterInfo/Count/text()", Mng).Item(i).Value
-                    BySizeCounterInfo.SizeCode = appNode.SelectNodes("//BySizeCounterInfo/SizeCode/text()", Mng).Item(i).Value
+                    ' Each of the four values is read from this entry; a missing one throws.
+                    BySizeCounterInfo.PaperType = appNode.SelectSingleNode("PaperType/text()", Mng).Value
+                    BySizeCounterInfo.Index = appNode.SelectSingleNode("Index/text()", Mng).Value
+                    BySizeCounterInfo.Count = appNode.SelectSingleNode("Count/text()", Mng).Value
+                    BySizeCounterInfo.SizeCode = appNode.SelectSingleNode("SizeCode/text()", Mng).Value
                     CounterInfo.DetailCounterInfo.BySizeCounterInfoList.Add(BySizeCounterInfo)
 
                     i = i + 1
@@ -255,13 +249,13 @@ Partial Public Class CMessageUtility
             For Each appNode In TmpNodeList
                 Consumable = New MFP.Device.AdminInfo.Comsumable.CConsumable
 
-                ' Same whole-document positional rule as the counters. Each node goes through
+                ' Each value is read relative to appNode. Each node goes through
                 ' isNullStr instead of having .Value read directly.
-                Consumable.Color = isNullStr(appNode.SelectNodes("//Consumable/Color/text()", Mng).Item(i))
-                Consumable.Name = isNullStr(appNode.SelectNodes("//Consumable/Name/text()", Mng).Item(i))
-                Consumable.Type = isNullStr(appNode.SelectNodes("//Consumable/Type/text()", Mng).Item(i))
-                Consumable.CurrentLevel.LevelPer = isNullStr(appNode.SelectNodes("//Consumable/CurrentLevel/LevelPer/text()", Mng).Item(i))
-                Consumable.CurrentLevel.LevelState = isNullStr(appNode.SelectNodes("//Consumable/CurrentLevel/LevelState/text()", Mng).Item(i))
+                Consumable.Color = isNullStr(appNode.SelectSingleNode("Color/text()", Mng))
+                Consumable.Name = isNullStr(appNode.SelectSingleNode("Name/text()", Mng))
+                Consumable.Type = isNullStr(appNode.SelectSingleNode("Type/text()", Mng))
+                Consumable.CurrentLevel.LevelPer = isNullStr(appNode.SelectSingleNode("CurrentLevel/LevelPer/text()", Mng))
+                Consumable.CurrentLevel.LevelState = isNullStr(appNode.SelectSingleNode("CurrentLevel/LevelState/text()", Mng))
 
                 ConsumableList.Add(Consumable.Copy)
                 i = i + 1
