@@ -810,6 +810,7 @@ Namespace Utility
 
                 ' An empty collection yields only the headers and this terminator.
                 sw.WriteLine("@End")
+                sw.Flush()
                 Return True
 
             Catch exp As Exception

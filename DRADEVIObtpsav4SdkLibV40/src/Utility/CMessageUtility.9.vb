@@ -57,13 +57,14 @@ Namespace Utility
                 ' The "@End" line marks the end of the records. A file that fails before this
                 ' point has no terminator.
                 writer.WriteLine("@End")
+                writer.Flush()
 
                 Return True
             Catch ex As Exception
                 Return False
             Finally
-                ' Close also flushes buffered lines. Errors from Close are swallowed, so the True
-                ' already returned still stands.
+                ' Buffered lines are flushed before True is returned. Errors from Close are
+                ' swallowed, so the True already returned still stands.
                 If (writer IsNot Nothing) Then
                     Try
                         writer.Close()
