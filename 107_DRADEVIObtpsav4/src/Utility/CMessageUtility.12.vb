@@ -435,7 +435,7 @@ Namespace Utility
                 End If
 
             Catch ex As Exception
-
+                Throw
             Finally
                 resultXml = Nothing
                 nodes = Nothing

@@ -396,6 +396,7 @@ Partial Public Class CMessageUtility
             Return ""
 
         Catch ex As Exception
+            Throw
         Finally
             oXmlDoc = Nothing
             oNodeList = Nothing
@@ -405,9 +406,8 @@ Partial Public Class CMessageUtility
             ScanCopy = Nothing
         End Try
 
-        ' Reached only when an exception inside the Try is swallowed by the empty Catch. The
-        ' caller then gets the serialized XML as it was before the ArraySize and Setting-to-Info
-        ' edits, not an empty string.
+        ' Not reached: every path in the Try returns, and an exception is passed on to the
+        ' caller.
         Return xmlstr
     End Function
 
