@@ -23,7 +23,7 @@ Namespace Utility
 
             'FaxID
             argsbuilder.Append(String.Format("<FaxID><ID>{0}</ID><Name>{1}</Name></FaxID>", _
-                                             PermanentFax.FaxID.ID, PermanentFax.FaxID.Name))
+                                             PermanentFax.FaxID.ID, ToSafeHtml(If(PermanentFax.FaxID.Name, ""))))
 
             'Information
             argsbuilder.Append(String.Format("<Information><Tti>{0}</Tti><Rti>{1}</Rti></Information>", _
@@ -42,7 +42,7 @@ Namespace Utility
                 ' Values passed through ToLower are sent lowercased, for example "True" becomes
                 ' "true". A Nothing value throws.
                 argsbuilder.Append(String.Format("<Entry>{0}</Entry>", PermanentFax.FaxSender.FaxSenderInfoList(i).Entry.ToLower()))
-                argsbuilder.Append(String.Format("<Name>{0}</Name>", PermanentFax.FaxSender.FaxSenderInfoList(i).Name))
+                argsbuilder.Append(String.Format("<Name>{0}</Name>", ToSafeHtml(If(PermanentFax.FaxSender.FaxSenderInfoList(i).Name, ""))))
                 argsbuilder.Append("</FaxSenderInfo>")
             Next i
             argsbuilder.Append("</FaxSenderInfoList>")

@@ -25,12 +25,12 @@ Namespace Utility
         ''' 　　複合機仕様共通定義書 _##複数項目のXML要素追加ルール
         ''' </reference>
         Public Shared Function GetPermanentSettingFaxMessage(ByVal PermanentFax As DRADEVIO.bt.psa.v4.DataObjectV345.Device.AdminSetting.Permanent.CPermanentFax, ByVal MessageNamespace As String) As String
-            ' Element order is fixed by these Append calls. Values are written by String.Format as
-            ' they are.
+            ' Element order is fixed by these Append calls. Values are written by String.Format, and
+            ' the name texts pass through ToSafeHtml first; a Nothing name is written empty.
             Dim xmlstr As StringBuilder = New StringBuilder
 
             xmlstr.Append("<Fax>")
-            xmlstr.Append(String.Format("<FaxID><ID>{0}</ID><Name>{1}</Name></FaxID>", PermanentFax.FaxID.ID, PermanentFax.FaxID.Name))
+            xmlstr.Append(String.Format("<FaxID><ID>{0}</ID><Name>{1}</Name></FaxID>", PermanentFax.FaxID.ID, ToSafeHtml(If(PermanentFax.FaxID.Name, ""))))
 
             xmlstr.Append(String.Format("<Information><Tti>{0}</Tti><Rti>{1}</Rti></Information>", PermanentFax.Information.Tti, PermanentFax.Information.Rti))
 
@@ -47,7 +47,7 @@ Namespace Utility
                 ' "true". A Nothing value throws here, and the same holds for every ToLower call
                 ' below.
                 xmlstr.Append(String.Format("<Entry>{0}</Entry>", PermanentFax.FaxSender.FaxSenderInfoList(i).Entry.ToLower()))
-                xmlstr.Append(String.Format("<Name>{0}</Name>", PermanentFax.FaxSender.FaxSenderInfoList(i).Name))
+                xmlstr.Append(String.Format("<Name>{0}</Name>", ToSafeHtml(If(PermanentFax.FaxSender.FaxSenderInfoList(i).Name, ""))))
                 xmlstr.Append("</FaxSenderInfo>")
             Next
             xmlstr.Append("</FaxSenderInfoList>")
@@ -124,7 +124,7 @@ Namespace Utility
             Dim xmlStr As StringBuilder = New StringBuilder
 
             xmlStr.Append("<Admin>")
-            ' Text fields pass through ToSafeHtml here, unlike the fax message.
+            ' Text fields pass through ToSafeHtml here, as in the fax message.
             xmlStr.Append(String.Format("<Name>{0}</Name>", ToSafeHtml(Admin.Name)))
             xmlStr.Append(String.Format("<InternalTelephone>{0}</InternalTelephone>", ToSafeHtml(Admin.InternalTelephone)))
             ' With isSSL True, the Address element is left out entirely.
