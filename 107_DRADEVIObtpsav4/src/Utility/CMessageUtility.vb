@@ -85,7 +85,7 @@ Partial Public Class CMessageUtility
 
             faultNode = xmlDoc.SelectSingleNode("//env:Fault", nsm)
             If faultNode Is Nothing Then
-                faultNode = xmlDoc.SelectSingleNode("//env:Fault", nsm)
+                faultNode = xmlDoc.SelectSingleNode("//Fault")
             End If
             ' Any SOAP Fault in the envelope namespace marks the reply as not an acknowledgement.
             If faultNode Is Nothing Then
@@ -173,7 +173,7 @@ Partial Public Class CMessageUtility
             nsm.AddNamespace("m", MessageNamespace)
 
             ' The Fault in the SOAP envelope namespace is tried first, then an unqualified Fault.
-            ' The field reads below use only the env:Fault paths.
+            ' The field reads below are made within the Fault found.
             faultNode = xmlDoc.SelectSingleNode("//env:Fault", nsm)
             If faultNode Is Nothing Then
                 faultNode = xmlDoc.SelectSingleNode("//Fault")
@@ -186,28 +186,28 @@ Partial Public Class CMessageUtility
             Else
                 'エラー処理対応
                 'CFaultクラスオブジェクトのプロパティに値を設定
-                info.faultcode = xmlDoc.SelectSingleNode("//env:Fault/faultcode/text()", nsm).Value
+                info.faultcode = faultNode.SelectSingleNode("faultcode/text()", nsm).Value
 
                 ' faultstring is optional and keeps the CFault default when absent.
-                If xmlDoc.SelectSingleNode("//env:Fault/faultstring/text()", nsm) IsNot Nothing Then
-                    info.faultstring = xmlDoc.SelectSingleNode("//env:Fault/faultstring/text()", nsm).Value
+                If faultNode.SelectSingleNode("faultstring/text()", nsm) IsNot Nothing Then
+                    info.faultstring = faultNode.SelectSingleNode("faultstring/text()", nsm).Value
                 End If
 
                 'faultstringノードxpath指定誤り修正
-                info.detail.Result.ResultInfo = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ResultInfo/text()", nsm).Value
+                info.detail.Result.ResultInfo = faultNode.SelectSingleNode("detail/m:Result/ResultInfo/text()", nsm).Value
 
-                info.detail.Result.FaultRequest = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/FaultRequest/text()", nsm).Value
+                info.detail.Result.FaultRequest = faultNode.SelectSingleNode("detail/m:Result/FaultRequest/text()", nsm).Value
 
                 'ErrorDetails要素
                 'xpath指定誤り修正
                 'SDM修正:Fix E5-2008-0002
-                info.detail.Result.ErrorDetails = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDetails/text()", nsm).Value
+                info.detail.Result.ErrorDetails = faultNode.SelectSingleNode("detail/m:Result/ErrorDetails/text()", nsm).Value
 
                 'ErrorDescription要素
                 'xpath指定誤り修正
-                If xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", nsm) IsNot Nothing Then
+                If faultNode.SelectSingleNode("detail/m:Result/ErrorDescription/text()", nsm) IsNot Nothing Then
                     ' ErrorDescription is optional and keeps the CFault default when absent.
-                    info.detail.Result.ErrorDescription = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", nsm).Value
+                    info.detail.Result.ErrorDescription = faultNode.SelectSingleNode("detail/m:Result/ErrorDescription/text()", nsm).Value
                 End If
 
                 Return info

@@ -109,7 +109,7 @@ Namespace Utility
             Try
                 '２パターン存在する。
                 node = envDoc.SelectSingleNode("//env:Fault", envNsmgr)
-                If node Is Nothing Then node = envDoc.SelectSingleNode("//env:Fault", envNsmgr)
+                If node Is Nothing Then node = envDoc.SelectSingleNode("//Fault")
                 If node Is Nothing Then Return True
                 Return False
             Catch ex As Exception
@@ -204,15 +204,15 @@ Namespace Utility
                 ' faultcode, ResultInfo, FaultRequest and ErrorDetails are required here. If any
                 ' one is missing, the Value read throws and the method returns Nothing.
                 ' faultstring and ErrorDescription are optional.
-                retFault.faultcode = envDoc.SelectSingleNode("//env:Fault/faultcode/text()", envNsmgr).Value
-                If envDoc.SelectSingleNode("//env:Fault/faultstring/text()", envNsmgr) IsNot Nothing Then
-                    retFault.faultstring = envDoc.SelectSingleNode("//env:Fault/faultstring/text()", envNsmgr).Value
+                retFault.faultcode = node.SelectSingleNode("faultcode/text()", envNsmgr).Value
+                If node.SelectSingleNode("faultstring/text()", envNsmgr) IsNot Nothing Then
+                    retFault.faultstring = node.SelectSingleNode("faultstring/text()", envNsmgr).Value
                 End If
-                retFault.detail.Result.ResultInfo = envDoc.SelectSingleNode("//env:Fault/detail/m:Result/ResultInfo/text()", envNsmgr).Value
-                retFault.detail.Result.FaultRequest = envDoc.SelectSingleNode("//env:Fault/detail/m:Result/FaultRequest/text()", envNsmgr).Value
-                retFault.detail.Result.ErrorDetails = envDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDetails/text()", envNsmgr).Value
-                If envDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", envNsmgr) IsNot Nothing Then
-                    retFault.detail.Result.ErrorDescription = envDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", envNsmgr).Value
+                retFault.detail.Result.ResultInfo = node.SelectSingleNode("detail/m:Result/ResultInfo/text()", envNsmgr).Value
+                retFault.detail.Result.FaultRequest = node.SelectSingleNode("detail/m:Result/FaultRequest/text()", envNsmgr).Value
+                retFault.detail.Result.ErrorDetails = node.SelectSingleNode("detail/m:Result/ErrorDetails/text()", envNsmgr).Value
+                If node.SelectSingleNode("detail/m:Result/ErrorDescription/text()", envNsmgr) IsNot Nothing Then
+                    retFault.detail.Result.ErrorDescription = node.SelectSingleNode("detail/m:Result/ErrorDescription/text()", envNsmgr).Value
                 End If
                 Return retFault
             Catch ex As Exception
