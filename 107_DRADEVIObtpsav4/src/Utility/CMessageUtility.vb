@@ -585,14 +585,14 @@ Partial Public Class CMessageUtility
                     With userLst.Item(targetIndex).AuthCounter
 
                         ' ##### Exist SupportMethod #####
-                        node = xmlDoc.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterList")
+                        node = authnode.SelectSingleNode("TotalCounterList")
                         If node IsNot Nothing Then
                             ' The list is replaced only when the element exists, so a user's
                             ' previous list survives when the message lacks it. Replacing it keeps
                             ' old counters from mixing with new ones.
                             .TotalCounterList = Nothing
                             .TotalCounterList = New DataObjectV322.Device.UserAuth.Parameter.CTypeCounterCollection
-                            nodeList = xmlDoc.SelectNodes("//AuthCounterList/AuthCounter/TotalCounterList/Counter")
+                            nodeList = authnode.SelectNodes("TotalCounterList/Counter")
                             Dim typeIndex As Integer = 0
                             For Each typenode As XmlNode In nodeList
 
@@ -600,27 +600,27 @@ Partial Public Class CMessageUtility
                                 ' added would be the same object holding the last values.
                                 typeCount = New DataObjectV322.Device.UserAuth.Parameter.CTypeCounter
                                 ' typeIndex pairs the nth Counter with the nth Type and the nth
-                                ' Count found by these document-wide paths. A Counter missing Type
+                                ' Count found within this AuthCounter. A Counter missing Type
                                 ' or Count throws here.
-                                typeCount.CounterType = typenode.SelectNodes("//AuthCounterList/AuthCounter/TotalCounterList/Counter/Type/text()", nsm).Item(typeIndex).Value
-                                typeCount.Count = typenode.SelectNodes("//AuthCounterList/AuthCounter/TotalCounterList/Counter/Count/text()", nsm).Item(typeIndex).Value
+                                typeCount.CounterType = authnode.SelectNodes("TotalCounterList/Counter/Type/text()", nsm).Item(typeIndex).Value
+                                typeCount.Count = authnode.SelectNodes("TotalCounterList/Counter/Count/text()", nsm).Item(typeIndex).Value
                                 .TotalCounterList.Add(typeCount)
 
                                 typeIndex = typeIndex + 1
                             Next
                         End If
                         ' ##### Exist SupportMethod #####
-                        node = xmlDoc.SelectSingleNode("//AuthCounterList/AuthCounter/CopyCounterList")
+                        node = authnode.SelectSingleNode("CopyCounterList")
                         If node IsNot Nothing Then
                             .CopyCounterList = Nothing
                             .CopyCounterList = New DataObjectV322.Device.UserAuth.Parameter.CTypeCounterCollection
-                            nodeList = xmlDoc.SelectNodes("//AuthCounterList/AuthCounter/CopyCounterList/Counter")
+                            nodeList = authnode.SelectNodes("CopyCounterList/Counter")
                             Dim typeIndex As Integer = 0
                             For Each typenode As XmlNode In nodeList
 
                                 typeCount = New DataObjectV322.Device.UserAuth.Parameter.CTypeCounter
-                                typeCount.CounterType = typenode.SelectNodes("//AuthCounterList/AuthCounter/CopyCounterList/Counter/Type/text()", nsm).Item(typeIndex).Value
-                                typeCount.Count = typenode.SelectNodes("//AuthCounterList/AuthCounter/CopyCounterList/Counter/Count/text()", nsm).Item(typeIndex).Value
+                                typeCount.CounterType = authnode.SelectNodes("CopyCounterList/Counter/Type/text()", nsm).Item(typeIndex).Value
+                                typeCount.Count = authnode.SelectNodes("CopyCounterList/Counter/Count/text()", nsm).Item(typeIndex).Value
                                 .CopyCounterList.Add(typeCount)
 
                                 typeIndex = typeIndex + 1
@@ -628,17 +628,17 @@ Partial Public Class CMessageUtility
                         End If
 
                         ' ##### Exist SupportMethod #####
-                        node = xmlDoc.SelectSingleNode("//AuthCounterList/AuthCounter/PrintCounterList")
+                        node = authnode.SelectSingleNode("PrintCounterList")
                         If node IsNot Nothing Then
                             .PrintCounterList = Nothing
                             .PrintCounterList = New DataObjectV322.Device.UserAuth.Parameter.CTypeCounterCollection
-                            nodeList = xmlDoc.SelectNodes("//AuthCounterList/AuthCounter/PrintCounterList/Counter")
+                            nodeList = authnode.SelectNodes("PrintCounterList/Counter")
                             Dim typeIndex As Integer = 0
                             For Each typenode As XmlNode In nodeList
 
                                 typeCount = New DataObjectV322.Device.UserAuth.Parameter.CTypeCounter
-                                typeCount.CounterType = typenode.SelectNodes("//AuthCounterList/AuthCounter/PrintCounterList/Counter/Type/text()", nsm).Item(typeIndex).Value
-                                typeCount.Count = typenode.SelectNodes("//AuthCounterList/AuthCounter/PrintCounterList/Counter/Count/text()", nsm).Item(typeIndex).Value
+                                typeCount.CounterType = authnode.SelectNodes("PrintCounterList/Counter/Type/text()", nsm).Item(typeIndex).Value
+                                typeCount.Count = authnode.SelectNodes("PrintCounterList/Counter/Count/text()", nsm).Item(typeIndex).Value
                                 .PrintCounterList.Add(typeCount)
                                 typeIndex = typeIndex + 1
                             Next
@@ -646,17 +646,17 @@ Partial Public Class CMessageUtility
 
 
                         ' ##### Exist SupportMethod #####
-                        node = xmlDoc.SelectSingleNode("//AuthCounterList/AuthCounter/ScanFaxCounterList")
+                        node = authnode.SelectSingleNode("ScanFaxCounterList")
                         If node IsNot Nothing Then
                             .ScanFaxCounterList = Nothing
                             .ScanFaxCounterList = New DataObjectV322.Device.UserAuth.Parameter.CTypeCounterCollection
-                            nodeList = xmlDoc.SelectNodes("//AuthCounterList/AuthCounter/ScanFaxCounterList/Counter")
+                            nodeList = authnode.SelectNodes("ScanFaxCounterList/Counter")
                             Dim typeIndex As Integer = 0
                             For Each typenode As XmlNode In nodeList
 
                                 typeCount = New DataObjectV322.Device.UserAuth.Parameter.CTypeCounter
-                                typeCount.CounterType = typenode.SelectNodes("//AuthCounterList/AuthCounter/ScanFaxCounterList/Counter/Type/text()", nsm).Item(typeIndex).Value
-                                typeCount.Count = typenode.SelectNodes("//AuthCounterList/AuthCounter/ScanFaxCounterList/Counter/Count/text()", nsm).Item(typeIndex).Value
+                                typeCount.CounterType = authnode.SelectNodes("ScanFaxCounterList/Counter/Type/text()", nsm).Item(typeIndex).Value
+                                typeCount.Count = authnode.SelectNodes("ScanFaxCounterList/Counter/Count/text()", nsm).Item(typeIndex).Value
                                 .ScanFaxCounterList.Add(typeCount)
                                 typeIndex = typeIndex + 1
                             Next

@@ -576,64 +576,64 @@ Namespace Utility
                             storeKey = True
                             With userLst(k).AuthCounter
                                 'トータルカウンタ
-                                node = envDoc.SelectSingleNode("//AuthCounterList/AuthCounter/TotalCounterList")
+                                node = Apinode.SelectSingleNode("TotalCounterList")
                                 If node IsNot Nothing Then
                                     ' A list in the reply replaces the user's whole collection.
                                     ' When the list element is absent, the previous collection is
                                     ' kept.
                                     .TotalCounterList = Nothing
                                     .TotalCounterList = New CTypeCounterCollection
-                                    ApiCounterNodeList = envDoc.SelectNodes("//AuthCounterList/AuthCounter/TotalCounterList/Counter")
+                                    ApiCounterNodeList = Apinode.SelectNodes("TotalCounterList/Counter")
 
                                     For j As Integer = 0 To ApiCounterNodeList.Count - 1
                                         NodeBuffer = New CTypeCounter
                                         ' Type and Count are paired by position j. A Counter
                                         ' missing either text makes Item return Nothing, the Value
                                         ' read throws, and the method returns False.
-                                        NodeBuffer.CounterType = Apinode.SelectNodes("//AuthCounterList/AuthCounter/TotalCounterList/Counter/Type/text()", envNsmgr).Item(j).Value
-                                        NodeBuffer.Count = Apinode.SelectNodes("//AuthCounterList/AuthCounter/TotalCounterList/Counter/Count/text()", envNsmgr).Item(j).Value
+                                        NodeBuffer.CounterType = Apinode.SelectNodes("TotalCounterList/Counter/Type/text()", envNsmgr).Item(j).Value
+                                        NodeBuffer.Count = Apinode.SelectNodes("TotalCounterList/Counter/Count/text()", envNsmgr).Item(j).Value
                                         .TotalCounterList.Add(NodeBuffer)
                                     Next
                                 End If
                                 'コピーカウンタ
-                                node = envDoc.SelectSingleNode("//AuthCounterList/AuthCounter/CopyCounterList")
+                                node = Apinode.SelectSingleNode("CopyCounterList")
                                 If node IsNot Nothing Then
                                     .CopyCounterList = Nothing
                                     .CopyCounterList = New CTypeCounterCollection
-                                    ApiCounterNodeList = envDoc.SelectNodes("//AuthCounterList/AuthCounter/CopyCounterList/Counter")
+                                    ApiCounterNodeList = Apinode.SelectNodes("CopyCounterList/Counter")
 
                                     For j As Integer = 0 To ApiCounterNodeList.Count - 1
                                         NodeBuffer = New CTypeCounter
-                                        NodeBuffer.CounterType = Apinode.SelectNodes("//AuthCounterList/AuthCounter/CopyCounterList/Counter/Type/text()", envNsmgr).Item(j).Value
-                                        NodeBuffer.Count = Apinode.SelectNodes("//AuthCounterList/AuthCounter/CopyCounterList/Counter/Count/text()", envNsmgr).Item(j).Value
+                                        NodeBuffer.CounterType = Apinode.SelectNodes("CopyCounterList/Counter/Type/text()", envNsmgr).Item(j).Value
+                                        NodeBuffer.Count = Apinode.SelectNodes("CopyCounterList/Counter/Count/text()", envNsmgr).Item(j).Value
                                         .CopyCounterList.Add(NodeBuffer)
                                     Next
                                 End If
                                 'プリントカウンタ
-                                node = envDoc.SelectSingleNode("//AuthCounterList/AuthCounter/PrintCounterList")
+                                node = Apinode.SelectSingleNode("PrintCounterList")
                                 If node IsNot Nothing Then
                                     .PrintCounterList = Nothing
                                     .PrintCounterList = New CTypeCounterCollection
-                                    ApiCounterNodeList = envDoc.SelectNodes("//AuthCounterList/AuthCounter/PrintCounterList/Counter")
+                                    ApiCounterNodeList = Apinode.SelectNodes("PrintCounterList/Counter")
 
                                     For j As Integer = 0 To ApiCounterNodeList.Count - 1
                                         NodeBuffer = New CTypeCounter
-                                        NodeBuffer.CounterType = Apinode.SelectNodes("//AuthCounterList/AuthCounter/PrintCounterList/Counter/Type/text()", envNsmgr).Item(j).Value
-                                        NodeBuffer.Count = Apinode.SelectNodes("//AuthCounterList/AuthCounter/PrintCounterList/Counter/Count/text()", envNsmgr).Item(j).Value
+                                        NodeBuffer.CounterType = Apinode.SelectNodes("PrintCounterList/Counter/Type/text()", envNsmgr).Item(j).Value
+                                        NodeBuffer.Count = Apinode.SelectNodes("PrintCounterList/Counter/Count/text()", envNsmgr).Item(j).Value
                                         .PrintCounterList.Add(NodeBuffer)
                                     Next
                                 End If
                                 'FaxScanカウンタ
-                                node = envDoc.SelectSingleNode("//AuthCounterList/AuthCounter/ScanFaxCounterList")
+                                node = Apinode.SelectSingleNode("ScanFaxCounterList")
                                 If node IsNot Nothing Then
                                     .ScanFaxCounterList = Nothing
                                     .ScanFaxCounterList = New CTypeCounterCollection
-                                    ApiCounterNodeList = envDoc.SelectNodes("//AuthCounterList/AuthCounter/ScanFaxCounterList/Counter")
+                                    ApiCounterNodeList = Apinode.SelectNodes("ScanFaxCounterList/Counter")
 
                                     For j As Integer = 0 To ApiCounterNodeList.Count - 1
                                         NodeBuffer = New CTypeCounter
-                                        NodeBuffer.CounterType = Apinode.SelectNodes("//AuthCounterList/AuthCounter/ScanFaxCounterList/Counter/Type/text()", envNsmgr).Item(j).Value
-                                        NodeBuffer.Count = Apinode.SelectNodes("//AuthCounterList/AuthCounter/ScanFaxCounterList/Counter/Count/text()", envNsmgr).Item(j).Value
+                                        NodeBuffer.CounterType = Apinode.SelectNodes("ScanFaxCounterList/Counter/Type/text()", envNsmgr).Item(j).Value
+                                        NodeBuffer.Count = Apinode.SelectNodes("ScanFaxCounterList/Counter/Count/text()", envNsmgr).Item(j).Value
                                         .ScanFaxCounterList.Add(NodeBuffer)
                                     Next
                                 End If
