@@ -99,4 +99,29 @@ Public Class SdkLibV34Tests
         Assert.Equal({"Sales", "Service desk", "Accounts"}, names)
     End Sub
 
+    <Fact>
+    Public Sub CountersAreReadForEachUserAndTrackFromTheirOwnEntry()
+        ' Two users and two tracks, each with one total counter of its own.
+        Dim users As New CUserInfoCollection
+        Dim tracks As New CTrackInfoCollection
+        For Each no As String In {"1", "2"}
+            Dim user As New CUserInfo
+            user.AuthUserSetting.AuthNo = no
+            users.Add(user)
+            Dim track As New CTrackInfo
+            track.TrackSetting.TrackID = no
+            tracks.Add(track)
+        Next
+        Dim userReply As String = "<Res><AuthCounterList>" &
+            "<AuthCounter><AuthNo>1</AuthNo><TotalCounterList><Counter><Type>Total</Type><Count>10</Count></Counter></TotalCounterList></AuthCounter>" &
+            "<AuthCounter><AuthNo>2</AuthNo><TotalCounterList><Counter><Type>Total</Type><Count>20</Count></Counter></TotalCounterList></AuthCounter>" &
+            "</AuthCounterList></Res>"
+        Dim trackReply As String = userReply.Replace("AuthCounter", "TrackCounter").Replace("AuthNo", "TrackID")
+
+        Assert.True(DRADEVIO.bt.psa.v4.Utility.CMessageUtility.SetUserCounter(userReply, "urn:m", users))
+        Assert.True(DRADEVIO.bt.psa.v4.Utility.CMessageUtility.SetTrackCounter(trackReply, "urn:m", tracks))
+        Assert.Equal({"20"}, users.Item(1).AuthCounter.TotalCounterList.Cast(Of Parameter.CTypeCounter).Select(Function(c) c.Count))
+        Assert.Equal({"20"}, tracks.Item(1).TrackCounter.TotalCounterList.Cast(Of Parameter.CTypeCounter).Select(Function(c) c.Count))
+    End Sub
+
 End Class
