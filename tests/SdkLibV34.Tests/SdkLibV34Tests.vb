@@ -124,4 +124,23 @@ Public Class SdkLibV34Tests
         Assert.Equal({"20"}, tracks.Item(1).TrackCounter.TotalCounterList.Cast(Of Parameter.CTypeCounter).Select(Function(c) c.Count))
     End Sub
 
+    <Fact>
+    Public Sub IdAndPasswordListLeavesTheDeviceEntryItComparesWithAsItWas()
+        ' An edited user whose name changed goes on the ID&PW list, and the device's entry
+        ' (DeviceDataB02) keeps its card data for the IC card lists that compare with it.
+        Dim device As New DRADEVIO.bt.psa.v4.DataObjectV34.CDevice
+        Dim stored As New CUserInfo
+        stored.AuthUserSetting.AuthNo = "5"
+        stored.AuthUserSetting.UserName = "carol"
+        stored.AuthUserSetting.CardAuthData = "0123"
+        device.DeviceDataB02.Authentication.UserCollection.Add(stored)
+        Dim edited As CUserInfo = stored.Copy
+        edited.AuthUserSetting.UserName = "caroline"
+        edited.EditFlag = CEnumDefine.EEditFlag.Modified
+        device.DeviceData.Authentication.UserCollection.Add(edited)
+
+        Assert.Equal(1, DRADEVIO.bt.psa.v4.SdkLibV34.Converter.CAuthDataUtility.CreateRegistUserListOmitIcCard(device).Count)
+        Assert.Equal("0123", device.DeviceDataB02.Authentication.UserCollection.Item(0).AuthUserSetting.CardAuthData)
+    End Sub
+
 End Class
