@@ -276,7 +276,7 @@ Partial Public MustInherit Class CSdkSequence
                 Me.log("SetPackageData", True, GetMessageResource("UserSetting"))
             Else
                 ' Unlike the other methods, fault parsing here is not wrapped in its own Try. If
-                ' it throws, the outer Catch returns False with no log entry.
+                ' it throws, the outer Catch writes a log entry and returns False.
                 m_Fault = CMessageUtility.GetFault(strRtn, m_MessageNamespace)
                 Me.GetOpenApiError()
                 Me.log("SetPackageData", False, GetMessageResource("UserSetting"))
@@ -286,7 +286,8 @@ Partial Public MustInherit Class CSdkSequence
             Return True
 
         Catch e As Exception
-            ' An exception returns False without writing a log entry.
+            ' An exception writes a log entry and returns False.
+            Me.log("SetPackageData", False, GetMessageResource("UserSetting"))
             Return False
 
         Finally
@@ -644,7 +645,15 @@ Partial Public MustInherit Class CSdkSequence
                         End If
 
                         myLogger.XmlLog("WriteUserAuthData_In", MaskKeysForLog(BodyMessage))
-                        Dim strRtn As String = m_Req.Request("AppReqSetUserAuthData", execCount, intervalTime, BodyMessage, attachFileName, True)
+                        Dim strRtn As String
+                        Try
+                            strRtn = m_Req.Request("AppReqSetUserAuthData", execCount, intervalTime, BodyMessage, attachFileName, True)
+                        Catch
+                            If File.Exists(attachFileName) Then
+                                File.Delete(attachFileName)
+                            End If
+                            Throw
+                        End Try
                         myLogger.XmlLog("WriteUserAuthData_Out", strRtn)
 
                         m_Response = strRtn

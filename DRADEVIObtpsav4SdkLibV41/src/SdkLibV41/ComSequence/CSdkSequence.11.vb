@@ -54,7 +54,7 @@ Namespace SdkLibV41.ComSequence
             Dim intAuthNo As Integer
             Dim bufferSize As Integer = 1000
             Dim cSmimaSetting As DataObjectV41.Device.Address.Parameter.CSMimeSetting
-            Dim tempFile As String
+            Dim tempFile As String = Nothing
             Dim XmlMessage As String
             Dim ResponseXML As String
             Dim Message As String
@@ -135,6 +135,13 @@ Namespace SdkLibV41.ComSequence
                 Return False
             Finally
                 cSmimaSetting = Nothing
+                Try
+                    If System.IO.File.Exists(tempFile) Then
+                        System.IO.File.Delete(tempFile)
+                    End If
+                Catch ex As Exception
+
+                End Try
             End Try
 
         End Function
@@ -154,7 +161,7 @@ Namespace SdkLibV41.ComSequence
             Dim intAuthNo As Integer
             Dim bufferSize As Integer = 1000
             Dim cAbbr As DataObjectV41.Device.Address.CAbbr
-            Dim tempFile As String
+            Dim tempFile As String = Nothing
             Dim XmlMessage As String
             Dim ResponseXML As String
             Dim Message As String
@@ -234,6 +241,13 @@ Namespace SdkLibV41.ComSequence
                 Return False
 
             Finally
+                Try
+                    If System.IO.File.Exists(tempFile) Then
+                        System.IO.File.Delete(tempFile)
+                    End If
+                Catch ex As Exception
+
+                End Try
             End Try
 
 
@@ -255,7 +269,7 @@ Namespace SdkLibV41.ComSequence
             Dim intAuthNo As Integer
             Dim bufferSize As Integer = 1000
             Dim cProgramKey As DataObjectV41.Device.Address.CProgramKey
-            Dim tempFile As String
+            Dim tempFile As String = Nothing
             Dim XmlMessage As String
             Dim ResponseXML As String
             Dim renameFileSize As Integer
@@ -326,7 +340,13 @@ Namespace SdkLibV41.ComSequence
                 log("WriteProgramKeySmime", False, "Exception")
                 Return False
             Finally
+                Try
+                    If System.IO.File.Exists(tempFile) Then
+                        System.IO.File.Delete(tempFile)
+                    End If
+                Catch ex As Exception
 
+                End Try
             End Try
 
 

@@ -603,6 +603,13 @@ Partial Public MustInherit Class CSdkSequence
         Catch ex As Exception
             ' Any exception, including one from the temporary file or the request, ends the loop
             ' and logs "Exception" in place of a user name.
+            Try
+                If IO.File.Exists(myFile) Then
+                    IO.File.Delete(myFile)
+                End If
+            Catch exDel As Exception
+
+            End Try
             log("SetUserAuthData", False, "Exception")
             Return False
         Finally
