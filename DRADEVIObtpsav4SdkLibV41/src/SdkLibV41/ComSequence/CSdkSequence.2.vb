@@ -319,9 +319,8 @@ Namespace SdkLibV41.ComSequence
                     Return False
                 End If
                 If m_LockKey Is Nothing OrElse "".Equals(m_LockKey) Then
-                    ' m_Fault is not assigned on this path. If no earlier request failed, reading
-                    ' it throws, and the Catch still returns False.
-                    log("EnterDeviceLock", False, m_Fault.detail.Result.ErrorDetails)
+                    ' m_Fault is not assigned on this path, so no error details are logged.
+                    log("EnterDeviceLock", False)
                     Return False
                 End If
                 log("EnterDeviceLock", True)
