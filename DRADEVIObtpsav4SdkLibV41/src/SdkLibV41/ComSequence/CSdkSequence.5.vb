@@ -48,8 +48,9 @@ Namespace SdkLibV41.ComSequence
                     If wAbbr.SendConfiguration.AddressInfo.IsPhotoExist = False Then
                         Continue For
                     End If
-                    ' An exception for one entry is caught here with nothing done, so the loop
-                    ' goes on to the next entry; only a device refusal ends the loop early.
+                    ' An exception for one entry is logged here and the loop goes on to the next
+                    ' entry; only a device
+                    ' refusal ends the loop early.
                     Try
 
                         ' Example: entry 12 with a random value of 83421 gives
@@ -98,6 +99,7 @@ Namespace SdkLibV41.ComSequence
                         End If
 
                     Catch wEx As Exception
+                        Me.log("GetAbbrPhoto", False, CResourceUtility.GetResourceMessage("Photo"))
                     Finally
                         ' This also runs on the Return False path and after a caught exception, so
                         ' no temporary file is left behind on either path.
@@ -177,6 +179,7 @@ Namespace SdkLibV41.ComSequence
                         End If
 
                     Catch wEx As Exception
+                        Me.log("GetProgramKeySmime", False, wKey.KeyNo)
                     Finally
                         If System.IO.File.Exists(wFileName) Then
                             System.IO.File.Delete(wFileName)
