@@ -547,9 +547,8 @@ Namespace SdkLibV41.ComSequence
                     If (DeviceAuthMethod.Equals("") = False) Then
 
 
-                        ' Exceptions inside this Try are swallowed. A page that throws is skipped
-                        ' and the loop goes on to the next page, so the method still returns True
-                        ' even if every page throws.
+                        ' An exception inside this Try is logged; the page is skipped and the loop
+                        ' goes on to the next page, as every copy of this read does.
                         Try
 
                             'ページ計算
@@ -598,7 +597,7 @@ Namespace SdkLibV41.ComSequence
                             End If
 
                         Catch ex As Exception
-
+                            log("GetUserAuthData", False, iPage)
                         Finally
 
 
@@ -663,9 +662,8 @@ Namespace SdkLibV41.ComSequence
                     ' pass without a request and the method returns True.
                     If (DeviceAuthMethod.Equals("CardAuth") = True AndAlso CardType.Length > 0) Then
 
-                        ' Exceptions inside this Try are swallowed. A page that throws is skipped
-                        ' and the next page is requested, so the method can return True without
-                        ' having stored anything.
+                        ' An exception inside this Try is logged; the page is skipped and the loop
+                        ' goes on to the next page, as every copy of this read does.
                         Try
 
                             'ページ計算
@@ -709,7 +707,7 @@ Namespace SdkLibV41.ComSequence
                             End If
 
                         Catch ex As Exception
-
+                            log("GetUserAuthData", False, iPage)
                         Finally
 
 
@@ -823,8 +821,7 @@ Namespace SdkLibV41.ComSequence
                     If (DeviceAuthMethod.Equals("") = False) Then
 
                         ' An exception for one user is logged and the loop moves on to the next
-                        ' user, so the method can still return True. Only a fault response stops
-                        ' the loop and returns False.
+                        ' user. Only a fault response stops the loop and returns False.
                         Try
 
                             ''E.取得対象の認証種別に対してループ
