@@ -340,6 +340,7 @@ Partial Public MustInherit Class CSdkSequence
         End If
         'zip解凍
         CZipUtility.ExtractZip(zipFile, m_DataFolder & "\Define\GartaLia\WSDL")
+        Return True
     End Function
 
     Protected Overloads Shared Function toIpAddress(ByVal source As String) As String
