@@ -379,7 +379,7 @@ Namespace SdkLibV41.ComSequence
                 m_HashTableFileID(m_FileID) = htFile
                 myLogger.log(attachFile, "DeleteUserAuthDataByPackage_AttachmentFile", "")
                 If CMessageUtility.IsAck(responseXml, m_MessageNamespace) Then
-                    log("DeltePackageData", True, GetMessageResource("UserAuthData"))
+                    log("DeletePackageData", True, GetMessageResource("UserAuthData"))
                 Else
                     m_Fault = CMessageUtility.GetFault(responseXml, m_MessageNamespace)
                     GetOpenApiError()
