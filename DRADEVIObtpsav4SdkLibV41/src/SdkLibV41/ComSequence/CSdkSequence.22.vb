@@ -111,8 +111,10 @@ Namespace SdkLibV41.ComSequence
 
                 Return True
             Catch ex As Exception
-                ' Exceptions yield False without touching m_Fault, so m_Fault may still hold an
-                ' earlier fault.
+                ' Exceptions yield False. The exception is logged and m_Fault is cleared, so no
+                ' earlier fault remains.
+                m_Fault = Nothing
+                Me.myLogger.log(ex.ToString, "CreateUserPrivateBoxByPackage_Exception", "")
                 Return False
             Finally
                 ' The temporary package is removed on every path: success, rejection and
