@@ -86,7 +86,7 @@ Namespace SdkLibV41.ComSequence
                     ' The _In/_Out tags are the only way to tell this method's traffic apart from
                     ' RegistUserAuthSetting's. The log() calls below use the name
                     ' "RegistUserAuthSetting" for both.
-                    myLogger.XmlLog("WriteUserAuthSettingForUpdate_In", request)
+                    myLogger.XmlLog("WriteUserAuthSettingForUpdate_In", MaskKeysForLog(request))
 
                     response = m_Req.Request("AppReqSetUserAuthSetting", IMMEDIATE_TIMEOUT, IMMEDIATE_LOOPINTERVAL, request)
                     myLogger.XmlLog("WriteUserAuthSettingForUpdate_Out", response)
@@ -208,7 +208,7 @@ Namespace SdkLibV41.ComSequence
                     request = String.Format(template, Me.m_AuthKey, Auto.ToString.ToLower, OverWrite.ToString.ToLower, Me.m_LockKey, message)
 
 
-                    myLogger.XmlLog("RegistUserAuthSetting_In", request)
+                    myLogger.XmlLog("RegistUserAuthSetting_In", MaskKeysForLog(request))
 
                     ' Each call waits with a timeout of 0 and a 1000 ms loop interval. A slow
                     ' device therefore holds up the whole loop.
@@ -434,7 +434,7 @@ Namespace SdkLibV41.ComSequence
                 ' The message is inserted right after LockKey with no wrapping element. Filtering,
                 ' Ipp, Http and Ldap instead wrap theirs in an element named after the
                 ' RequestItem.
-                myLogger.XmlLog("WriteNetworkAppleTalk_In", command)
+                myLogger.XmlLog("WriteNetworkAppleTalk_In", MaskKeysForLog(command))
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", connectionTimeout, loopIntervalTime, command)
                 myLogger.XmlLog("WriteNetworkAppleTalk_Out", response)
 
@@ -486,7 +486,7 @@ Namespace SdkLibV41.ComSequence
                 ' AppReqSetDevice
                 command = String.Format("<AppReqSetDeviceInfoDetail><RequestItem>Bonjour</RequestItem><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey>{2}</AppReqSetDeviceInfoDetail>", Me.m_AuthKey, Me.m_LockKey, message)
 
-                myLogger.XmlLog("WriteNetworkBonjour_In", command)
+                myLogger.XmlLog("WriteNetworkBonjour_In", MaskKeysForLog(command))
 
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", connectionTimeout, loopIntervalTime, command)
                 myLogger.XmlLog("WriteNetworkBonjour_Out", response)
@@ -535,7 +535,7 @@ Namespace SdkLibV41.ComSequence
                 command = String.Format("<AppReqSetDeviceInfoDetail><RequestItem>Filtering</RequestItem><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><Filtering>{2}</Filtering></AppReqSetDeviceInfoDetail>", Me.m_AuthKey, Me.m_LockKey, message)
                 ' The command built above wraps the Filtering message in a <Filtering> element, so
                 ' the message passed in must be that element's content only.
-                myLogger.XmlLog("WriteNetworkFiltering_In", command)
+                myLogger.XmlLog("WriteNetworkFiltering_In", MaskKeysForLog(command))
 
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", connectionTimeout, loopIntervalTime, command)
                 myLogger.XmlLog("WriteNetworkFiltering_Out", response)
@@ -579,7 +579,7 @@ Namespace SdkLibV41.ComSequence
                 message = CMessageUtility.GetDeviceNetworkSetting_FtpClient(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, m_MessageNamespace)
                 ' AppReqSetDevice
                 command = String.Format("<AppReqSetDeviceInfoDetail><RequestItem>FtpClient</RequestItem><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey>{2}</AppReqSetDeviceInfoDetail>", Me.m_AuthKey, Me.m_LockKey, message)
-                myLogger.XmlLog("WriteNetworkFtpClient_In", command)
+                myLogger.XmlLog("WriteNetworkFtpClient_In", MaskKeysForLog(command))
 
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", connectionTimeout, loopIntervalTime, command)
                 myLogger.XmlLog("WriteNetworkFtpClient_Out", response)
@@ -630,7 +630,7 @@ Namespace SdkLibV41.ComSequence
                 message = CMessageUtility.GetDeviceNetworkSetting_Ftpd(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, m_MessageNamespace)
                 ' AppReqSetDevice
                 command = String.Format("<AppReqSetDeviceInfoDetail><RequestItem>Ftpd</RequestItem><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey>{2}</AppReqSetDeviceInfoDetail>", Me.m_AuthKey, Me.m_LockKey, message)
-                myLogger.XmlLog("WriteNetworkFtpd_In", command)
+                myLogger.XmlLog("WriteNetworkFtpd_In", MaskKeysForLog(command))
 
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", connectionTimeout, loopIntervalTime, command)
                 myLogger.XmlLog("WriteNetworkFtpd_Out", response)
@@ -675,7 +675,7 @@ Namespace SdkLibV41.ComSequence
                 command = String.Format("<AppReqSetDeviceInfoDetail><RequestItem>Ipp</RequestItem><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><Ipp>{2}</Ipp></AppReqSetDeviceInfoDetail>", Me.m_AuthKey, Me.m_LockKey, message)
                 ' The command built above wraps the message in <Ipp>, unlike AppleTalk, Bonjour,
                 ' FtpClient, Ftpd and Lpr.
-                myLogger.XmlLog("WriteNetworkIpp_In", command)
+                myLogger.XmlLog("WriteNetworkIpp_In", MaskKeysForLog(command))
 
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", connectionTimeout, loopIntervalTime, command)
                 myLogger.XmlLog("WriteNetworkIpp_Out", response)
@@ -720,7 +720,7 @@ Namespace SdkLibV41.ComSequence
                 command = String.Format("<AppReqSetDeviceInfoDetail><RequestItem>Http</RequestItem><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><Http>{2}</Http></AppReqSetDeviceInfoDetail>", Me.m_AuthKey, Me.m_LockKey, message)
                 ' The command built above wraps the message in <Http>, so the message must be that
                 ' element's content only.
-                myLogger.XmlLog("WriteNetworkHttp_In", command)
+                myLogger.XmlLog("WriteNetworkHttp_In", MaskKeysForLog(command))
 
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", connectionTimeout, loopIntervalTime, command)
                 myLogger.XmlLog("WriteNetworkHttp_Out", response)
@@ -766,7 +766,7 @@ Namespace SdkLibV41.ComSequence
 
                 ' The command built above wraps the message in <Ldap>, so the message must be that
                 ' element's content only.
-                myLogger.XmlLog("WriteNetworkLdap_In", command)
+                myLogger.XmlLog("WriteNetworkLdap_In", MaskKeysForLog(command))
 
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", connectionTimeout, loopIntervalTime, command)
                 myLogger.XmlLog("WriteNetworkLdap_Out", response)
@@ -815,7 +815,7 @@ Namespace SdkLibV41.ComSequence
                 command = String.Format("<AppReqSetDeviceInfoDetail><RequestItem>Lpr</RequestItem><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey>{2}</AppReqSetDeviceInfoDetail>", Me.m_AuthKey, Me.m_LockKey, message)
                 ' The Lpr message is inserted after LockKey without a wrapping element, as with
                 ' AppleTalk.
-                myLogger.XmlLog("WriteNetworkLpr_In", command)
+                myLogger.XmlLog("WriteNetworkLpr_In", MaskKeysForLog(command))
 
 
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", connectionTimeout, loopIntervalTime, command)

@@ -44,9 +44,8 @@ Namespace SdkLibV41.ComSequence
                                         m_LockKey, _
                                         body)
 
-                ' The logged request holds the AuthKey and LockKey values exactly as they are
-                ' sent.
-                myLogger.XmlLog("WriteNetworkMailReceive_In", request)
+                ' The logged request has the AuthKey and LockKey values masked.
+                myLogger.XmlLog("WriteNetworkMailReceive_In", MaskKeysForLog(request))
                 ' Every method here passes this same operation name. The section being written
                 ' differs only in RequestItem and in the body.
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", retrycount, retryInterval, request)
@@ -113,7 +112,7 @@ Namespace SdkLibV41.ComSequence
                                         m_LockKey, _
                                         body)
 
-                myLogger.XmlLog("WriteNetworkMailReceiveSmtp_In", request)
+                myLogger.XmlLog("WriteNetworkMailReceiveSmtp_In", MaskKeysForLog(request))
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", retrycount, retryInterval, request)
                 myLogger.XmlLog("WriteNetworkMailReceiveSmtp_Out", response)
                 m_Response = response
@@ -159,7 +158,7 @@ Namespace SdkLibV41.ComSequence
                                         m_LockKey, _
                                         body)
 
-                myLogger.XmlLog("WriteNetworkMailSend_In", request)
+                myLogger.XmlLog("WriteNetworkMailSend_In", MaskKeysForLog(request))
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", retrycount, retryInterval, request)
                 myLogger.XmlLog("WriteNetworkMailSend_Out", response)
                 m_Response = response
@@ -206,7 +205,7 @@ Namespace SdkLibV41.ComSequence
                                         m_LockKey, _
                                         body)
 
-                myLogger.XmlLog("WriteNetworkNetWare_In", request)
+                myLogger.XmlLog("WriteNetworkNetWare_In", MaskKeysForLog(request))
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", retrycount, retryInterval, request)
                 myLogger.XmlLog("WriteNetworkNetWare_Out", response)
                 m_Response = response
@@ -254,24 +253,27 @@ Namespace SdkLibV41.ComSequence
                                         m_LockKey, _
                                         body)
 
-                myLogger.XmlLog("WriteNetworkSetting_NetworkFax_In", request)
+                myLogger.XmlLog("WriteNetworkSetting_NetworkFax_In", MaskKeysForLog(request))
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", retrycount, retryInterval, request)
                 myLogger.XmlLog("WriteNetworkSetting_NetworkFax_Out", response)
                 m_Response = response
 
                 'ack判定
                 If CMessageUtility.IsAck(response, m_MessageNamespace) Then
+                    log(NameOf(WriteNetworkSetting_NetworkFax), True)
                 Else
                     Try
                         m_Fault = CMessageUtility.GetFault(response, m_MessageNamespace)
                         GetOpenApiError()
                     Catch ex As Exception
                     End Try
+                    log(NameOf(WriteNetworkSetting_NetworkFax), False)
                     Return False
                 End If
                 Return True
 
             Catch ex As Exception
+                log(NameOf(WriteNetworkSetting_NetworkFax), False)
                 Return False
             End Try
 
@@ -296,7 +298,7 @@ Namespace SdkLibV41.ComSequence
                                         m_LockKey, _
                                         body)
 
-                myLogger.XmlLog("WriteNetworkNtp_In", request)
+                myLogger.XmlLog("WriteNetworkNtp_In", MaskKeysForLog(request))
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", retrycount, retryInterval, request)
                 myLogger.XmlLog("WriteNetworkNtp_Out", response)
                 m_Response = response
@@ -341,7 +343,7 @@ Namespace SdkLibV41.ComSequence
                                         m_LockKey, _
                                         body)
 
-                myLogger.XmlLog("WriteNetworkOpenApi_In", request)
+                myLogger.XmlLog("WriteNetworkOpenApi_In", MaskKeysForLog(request))
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", retrycount, retryInterval, request)
                 myLogger.XmlLog("WriteNetworkOpenApi_Out", response)
                 m_Response = response
@@ -388,7 +390,7 @@ Namespace SdkLibV41.ComSequence
                                         m_LockKey, _
                                         body)
 
-                myLogger.XmlLog("WriteNetworkRawPort_In", request)
+                myLogger.XmlLog("WriteNetworkRawPort_In", MaskKeysForLog(request))
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", retrycount, retryInterval, request)
                 myLogger.XmlLog("WriteNetworkRawPort_Out", response)
                 m_Response = response
@@ -433,7 +435,7 @@ Namespace SdkLibV41.ComSequence
                                         m_LockKey, _
                                         body)
 
-                myLogger.XmlLog("WriteNetworkSlp_In", request)
+                myLogger.XmlLog("WriteNetworkSlp_In", MaskKeysForLog(request))
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", retrycount, retryInterval, request)
                 myLogger.XmlLog("WriteNetworkSlp_Out", response)
                 m_Response = response
@@ -478,7 +480,7 @@ Namespace SdkLibV41.ComSequence
                                         m_LockKey, _
                                         body)
 
-                myLogger.XmlLog("WriteNetworkSmime_In", request)
+                myLogger.XmlLog("WriteNetworkSmime_In", MaskKeysForLog(request))
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", retrycount, retryInterval, request)
                 myLogger.XmlLog("WriteNetworkSmime_Out", response)
                 m_Response = response
@@ -528,7 +530,7 @@ Namespace SdkLibV41.ComSequence
                                         m_LockKey, _
                                         body)
 
-                myLogger.XmlLog("WriteNetworkSnmpSetting_In", request)
+                myLogger.XmlLog("WriteNetworkSnmpSetting_In", MaskKeysForLog(request))
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", retrycount, retryInterval, request)
                 myLogger.XmlLog("WriteNetworkSnmpSetting_Out", response)
                 m_Response = response
@@ -577,7 +579,7 @@ Namespace SdkLibV41.ComSequence
                                         m_LockKey, _
                                         body)
 
-                myLogger.XmlLog("WriteNetworkTcpipGeneral_In", request)
+                myLogger.XmlLog("WriteNetworkTcpipGeneral_In", MaskKeysForLog(request))
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", retrycount, retryInterval, request)
                 myLogger.XmlLog("WriteNetworkTcpipGeneral_Out", response)
                 m_Response = response
@@ -624,7 +626,7 @@ Namespace SdkLibV41.ComSequence
                                         m_LockKey, _
                                         body)
 
-                myLogger.XmlLog("WriteNetworkTcpSocket_In", request)
+                myLogger.XmlLog("WriteNetworkTcpSocket_In", MaskKeysForLog(request))
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", retrycount, retryInterval, request)
                 myLogger.XmlLog("WriteNetworkTcpSocket_Out", response)
                 m_Response = response
@@ -670,7 +672,7 @@ Namespace SdkLibV41.ComSequence
                                         m_LockKey, _
                                         body)
 
-                myLogger.XmlLog("WriteNetworkWebService_In", request)
+                myLogger.XmlLog("WriteNetworkWebService_In", MaskKeysForLog(request))
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", retrycount, retryInterval, request)
                 myLogger.XmlLog("WriteNetworkWebService_Out", response)
                 m_Response = response
@@ -718,7 +720,7 @@ Namespace SdkLibV41.ComSequence
                                         m_LockKey, _
                                         body)
 
-                myLogger.XmlLog("WriteNetworkWindowsNetwork_In", request)
+                myLogger.XmlLog("WriteNetworkWindowsNetwork_In", MaskKeysForLog(request))
                 response = m_Req.Request("AppReqSetDeviceInfoDetail", retrycount, retryInterval, request)
                 myLogger.XmlLog("WriteNetworkWindowsNetwork_Out", response)
                 m_Response = response
