@@ -101,6 +101,29 @@ Public Class SdkLibV42Tests
         Assert.Equal({"Sales", "Helpdesk", "Accounts"}, Names(Load(NewDeviceInfo("12345678")).Device.DeviceDataB02))
     End Sub
 
+    <Fact>
+    Public Sub WrittenNetworkSettingLeavesNoKeyInTheLog()
+        Dim info As CDeviceManagementInfo = NewDeviceInfo("12345678")
+        Dim admin As CLoadConfig = info.LoadConfigList.Cast(Of CLoadConfig)().First(Function(c) c.FunctionKind = CEnumDefine.EFunction.AdminSetting)
+        admin.DoLoad = True
+        admin.DoWrite = True
+        Dim device As CDevice = Load(info).Device
+        device.DeviceData = device.DeviceDataB02.Copy()
+        device.DeviceDataB01 = device.DeviceDataB02.Copy()
+        device.DeviceData.DeviceAdminSetting.NetworkSetting.Ntp.Enable = "On"
+
+        Dim writer As CWriteController = Nothing
+        OnUiThread(Sub()
+                       writer = New CWriteController(m_Folder, m_Folder, "key", device, info, False, False, Nothing)
+                       writer.Execute()
+                   End Sub)
+
+        Assert.True(writer.LoadResult, writer.LastError.ToString())
+        Dim sent As String() = Directory.GetFiles(m_Folder, "*.log").SelectMany(Function(f) File.ReadAllLines(f)).Where(Function(l) l.Contains("[WriteNetworkNtp_In]")).ToArray()
+        Assert.NotEmpty(sent)
+        Assert.All(sent, Sub(l) Assert.Matches("<AuthKey>\*+</AuthKey>.*<LockKey>\*+</LockKey>", l))
+    End Sub
+
     Private Function ConfirmAdmin(ByVal password As String) As CConfirmAdminController
         Dim controller As CConfirmAdminController = Nothing
         OnUiThread(Sub()
