@@ -942,7 +942,7 @@ Namespace SdkLibV345.ComSequence
 
                 ' An ack without a lock key counts as a failure.
                 If m_LockKey Is Nothing OrElse "".Equals(m_LockKey) Then
-                    log("EnterDeviceLock", False, m_Fault.detail.Result.ErrorDetails)
+                    log("EnterDeviceLock", False)
                     Return False
                 End If
 

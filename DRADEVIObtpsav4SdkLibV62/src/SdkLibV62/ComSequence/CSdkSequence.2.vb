@@ -382,7 +382,7 @@ Namespace SdkLibV62.ComSequence
 
                 ' An ACK that carries no lock key is still a failed lock.
                 If m_LockKey Is Nothing OrElse "".Equals(m_LockKey) Then
-                    log("EnterDeviceLock", False, m_Fault.detail.Result.ErrorDetails)
+                    log("EnterDeviceLock", False)
                     Return False
                 End If
 

@@ -327,7 +327,7 @@ Namespace SdkLibV65.ComSequence
 
                 ' An Ack without a LockKey counts as a failed lock.
                 If m_LockKey Is Nothing OrElse "".Equals(m_LockKey) Then
-                    log("EnterDeviceLock", False, m_Fault.detail.Result.ErrorDetails)
+                    log("EnterDeviceLock", False)
                     Return False
                 End If
 
