@@ -42,36 +42,32 @@ Namespace Utility
                 Dim ind As Integer
 
                 ' index counts TrackCounter elements in document order. It rises for unmatched
-                ' tracks too, so it stays aligned with the absolute queries below.
+                ' tracks too.
                 nodeList = doc.SelectNodes("//TrackCounterList/TrackCounter")
                 For Each trackNode As XmlNode In nodeList
-                    ' This path is searched from the document root, not from trackNode. It takes
-                    ' the index-th TrackID in the whole message, so the pairing holds only while
-                    ' each TrackCounter has exactly one TrackID.
-                    Dim trackid As String = trackNode.SelectNodes("//TrackCounter/TrackID/text()", nsmgrNcc).Item(index).Value
+                    ' This path is searched from trackNode, so each TrackCounter reads only its own
+                    ' TrackID. A track without TrackID text is skipped.
+                    Dim trackIdNode As XmlNode = trackNode.SelectSingleNode("TrackID/text()")
+                    Dim trackid As String = If(trackIdNode Is Nothing, Nothing, trackIdNode.Value)
 
 
                     isExistsTrack = False
-                    isExistsTrack = htTrackList.Contains(trackid)
+                    isExistsTrack = trackid IsNot Nothing AndAlso htTrackList.Contains(trackid)
                     If isExistsTrack Then
                         ' An ID missing from htTrackList skips the track and leaves its entry in
                         ' trackLst untouched.
                         ind = htTrackList.Item(trackid)
                         With trackLst.Item(ind).TrackCounter
 
-                            ' The existence check covers the whole message. A list is replaced
-                            ' only when at least one such element appears; otherwise the previous
+                            ' The existence check looks only inside this track. A list is replaced
+                            ' only when this track has such an element; otherwise the previous
                             ' collection stays as it was.
-                            node = doc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterList")
+                            node = trackNode.SelectSingleNode("TotalCounterList")
                             If Not node Is Nothing Then
                                 .TotalCounterList = Nothing
                                 .TotalCounterList = New DataObjectV41.Device.UserAuth.Parameter.CTypeCounterCollection
-                                Dim nodes3 As XmlNodeList = doc.SelectNodes("//TrackCounterList/TrackCounter/TotalCounterList")
-
-                                ' Takes the index-th TotalCounterList in the document as this
-                                ' track's list. With two tracks where only the second has one,
-                                ' Item(1) is Nothing and the loop throws.
-                                Dim node3 As XmlNode = nodes3.Item(index)
+                                ' Takes this track's own TotalCounterList.
+                                Dim node3 As XmlNode = node
                                 Dim subIndex As Integer = 0
                                 For Each subNode As XmlNode In node3.SelectNodes("TypeCount")
                                     ' A TypeCount without Type is dropped silently.
@@ -88,15 +84,13 @@ Namespace Utility
                                 Next
                             End If
 
-                            ' Follows the same replace-only-if-present and index-pairing rules as
+                            ' Follows the same replace-only-if-present and per-track rules as
                             ' TotalCounterList.
-                            node = doc.SelectSingleNode("//TrackCounterList/TrackCounter/CopyCounterList")
+                            node = trackNode.SelectSingleNode("CopyCounterList")
                             If Not node Is Nothing Then
                                 .CopyCounterList = Nothing
                                 .CopyCounterList = New DataObjectV41.Device.UserAuth.Parameter.CTypeCounterCollection
-                                Dim nodes3 As XmlNodeList = doc.SelectNodes("//TrackCounterList/TrackCounter/CopyCounterList")
-
-                                Dim node3 As XmlNode = nodes3.Item(index)
+                                Dim node3 As XmlNode = node
                                 Dim subIndex As Integer = 0
                                 For Each subNode As XmlNode In node3.SelectNodes("TypeCount")
                                     If subNode.SelectSingleNode("Type") Is Nothing Then
@@ -111,13 +105,11 @@ Namespace Utility
                             End If
 
                             ' Follows the same rules as TotalCounterList.
-                            node = doc.SelectSingleNode("//TrackCounterList/TrackCounter/PrintCounterList")
+                            node = trackNode.SelectSingleNode("PrintCounterList")
                             If Not node Is Nothing Then
                                 .PrintCounterList = Nothing
                                 .PrintCounterList = New DataObjectV41.Device.UserAuth.Parameter.CTypeCounterCollection
-                                Dim nodes3 As XmlNodeList = doc.SelectNodes("//TrackCounterList/TrackCounter/PrintCounterList")
-
-                                Dim node3 As XmlNode = nodes3.Item(index)
+                                Dim node3 As XmlNode = node
                                 Dim subIndex As Integer = 0
                                 For Each subNode As XmlNode In node3.SelectNodes("TypeCount")
                                     If subNode.SelectSingleNode("Type") Is Nothing Then
@@ -132,12 +124,11 @@ Namespace Utility
                             End If
 
                             ' Follows the same rules as TotalCounterList.
-                            node = doc.SelectSingleNode("//TrackCounterList/TrackCounter/ScanFaxCounterList")
+                            node = trackNode.SelectSingleNode("ScanFaxCounterList")
                             If Not node Is Nothing Then
                                 .ScanFaxCounterList = Nothing
                                 .ScanFaxCounterList = New DataObjectV41.Device.UserAuth.Parameter.CTypeCounterCollection
-                                Dim nodes3 As XmlNodeList = doc.SelectNodes("//TrackCounterList/TrackCounter/ScanFaxCounterList")
-                                Dim node3 As XmlNode = nodes3.Item(index)
+                                Dim node3 As XmlNode = node
                                 Dim subIndex As Integer = 0
                                 For Each subNode As XmlNode In node3.SelectNodes("TypeCount")
                                     If subNode.SelectSingleNode("Type") Is Nothing Then Continue For
