@@ -478,11 +478,10 @@ Namespace Utility
                         ' document order. i is not reset anywhere inside the With block.
                         For Each node As System.Xml.XmlNode In xmlNodeList
                             Value = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Network.Parameter.CDnsServer
-                            ' The path starts with //, so it is evaluated from the document root
-                            ' rather than from node. The list holds the Index text of every Server
-                            ' in the document, and Item(i) picks the one at position i.
-                            Value.Index = isNullStr(node.SelectNodes("//Server/Index/text()", mgr).Item(i))
-                            Value.IpAddress = isNullStr(node.SelectNodes("//Server/IpAddress/text()", mgr).Item(i))
+                            ' The paths are relative, so they are evaluated from node and read
+                            ' only the children of this Server.
+                            Value.Index = isNullStr(node.SelectSingleNode("Index/text()", mgr))
+                            Value.IpAddress = isNullStr(node.SelectSingleNode("IpAddress/text()", mgr))
                             ' When this Server has no Priority text, Priority keeps the value a new CDnsServer
                             ' starts with.
                             If node.SelectSingleNode("Priority/text()", mgr) IsNot Nothing Then
@@ -515,9 +514,9 @@ Namespace Utility
                         Next
 
                         ' This appends empty CDnsServer entries to DNSServerList only, one for
-                        ' each k from i up to 7. With i = 5 that adds three entries (k = 5, 6, 7),
-                        ' and with i at 8 or more it adds none.
-                        Dim k As Integer = i
+                        ' each k from the Server count up to 7. With five servers that adds three
+                        ' entries (k = 5, 6, 7), and with eight or more it adds none.
+                        Dim k As Integer = xmlNodeList.Count
                         While (k <= 7)
                             Value = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Network.Parameter.CDnsServer
 
