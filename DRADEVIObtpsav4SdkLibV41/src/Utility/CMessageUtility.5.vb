@@ -398,8 +398,8 @@ Namespace Utility
                     With ReferLicenceGroup
                         .ReferGroupNo = xmlDocument.SelectSingleNode("//ReferLicenceGroup/ReferGroupNo/text()").Value
                         ' ReferGroupName is optional and becomes "". ReferGroupNo and
-                        ' ReferPossibleLevel are required; a missing one throws into the empty
-                        ' Catch, and fields set before it stay in place.
+                        ' ReferPossibleLevel are required; a missing one throws into the Catch,
+                        ' which returns False, and fields set before it stay in place.
                         If xmlDocument.SelectSingleNode("//ReferLicenceGroup/ReferGroupName/text()") IsNot Nothing Then
                             .ReferGroupName = xmlDocument.SelectSingleNode("//ReferLicenceGroup/ReferGroupName/text()").Value
                         Else
@@ -408,8 +408,10 @@ Namespace Utility
                         .ReferPossibleLevel = xmlDocument.SelectSingleNode("//ReferLicenceGroup/ReferPossibleLevel/text()").Value
                     End With
                 End If
+                Return True
 
             Catch ex As Exception
+                Return False
             End Try
         End Function
 
