@@ -60,9 +60,9 @@ Namespace Utility
                     box.SearchKey = xmlDoc.SelectSingleNode("//BoxInfo/SearchKey/text()").Value
                     '' CreateUserName
                     xmlNode = xmlDoc.SelectSingleNode("//BoxInfo/UserName")
-                    ' An empty UserName or TrackID element has no text node and ends the call with
-                    ' False. ServerName below checks for that case and is skipped instead.
-                    If xmlNode IsNot Nothing Then
+                    ' An empty UserName, ServerName or TrackID element has no text node and is
+                    ' skipped, keeping the previous value in box.
+                    If xmlNode IsNot Nothing AndAlso xmlDoc.SelectSingleNode("//BoxInfo/UserName/text()") IsNot Nothing Then
                         box.CreateInf.UserName = xmlDoc.SelectSingleNode("//BoxInfo/UserName/text()").Value
                     End If
                     '' ServerName
@@ -74,7 +74,7 @@ Namespace Utility
                     End If
                     '' TrackID
                     xmlNode = xmlDoc.SelectSingleNode("//BoxInfo/TrackID")
-                    If xmlNode IsNot Nothing Then
+                    If xmlNode IsNot Nothing AndAlso xmlDoc.SelectSingleNode("//BoxInfo/TrackID/text()") IsNot Nothing Then
                         box.TrackID = xmlDoc.SelectSingleNode("//BoxInfo/TrackID/text()").Value
                     End If
 
