@@ -38,7 +38,7 @@ Namespace Utility
 
             result.Append("<Fax>")
             result.Append(String.Format("<FaxID><ID>{0}</ID><Name>{1}</Name></FaxID>", _
-                                        PermanentFax.FaxID.ID, PermanentFax.FaxID.Name))
+                                        PermanentFax.FaxID.ID, ToSafeHtml(PermanentFax.FaxID.Name)))
             result.Append(String.Format("<Information><Tti>{0}</Tti><PrintReceiversName>{1}</PrintReceiversName><Rti>{2}</Rti></Information>", _
                                         PermanentFax.Information.Tti, _
                                         PermanentFax.Information.PrintReceiversName, _
@@ -58,7 +58,7 @@ Namespace Utility
                 result.Append(String.Format("<Entry>{0}</Entry>", _
                                             PermanentFax.FaxSender.FaxSenderInfoList.Item(i).Entry.ToLower))
                 result.Append(String.Format("<Name>{0}</Name>", _
-                                            PermanentFax.FaxSender.FaxSenderInfoList.Item(i).Name))
+                                            ToSafeHtml(PermanentFax.FaxSender.FaxSenderInfoList.Item(i).Name)))
                 result.Append("</FaxSenderInfo>")
             Next
             result.Append("</FaxSenderInfoList>")
@@ -327,7 +327,7 @@ Namespace Utility
                         'BiometricAuthSetting要素を削除する
                         working.BiometricAuthSetting = Nothing
                 End Select
-                If working.AuthDataType <> CAuthDeviceSetting.AuthDataTypeEnum.None Then
+                If working.AuthDataType <> CAuthDeviceSetting.AuthDataTypeEnum.None AndAlso working.CardAuthSetting IsNot Nothing Then
                     ' An empty CardType2 is turned into Nothing, so the element is left out rather
                     ' than sent empty.
                     If (working.CardAuthSetting.CardType2 Is Nothing) OrElse (working.CardAuthSetting.CardType2.Length = 0) Then
