@@ -72,6 +72,7 @@ Namespace Utility
                 Next
                 'I’[
                 oSw.WriteLine("@End")
+                oSw.Flush()
                 ' Returning inside Try still runs Finally, which closes and flushes the writer.
                 Return True
 
