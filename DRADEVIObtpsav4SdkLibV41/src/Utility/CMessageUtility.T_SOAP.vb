@@ -104,11 +104,11 @@ Namespace Utility
                         For Each WinsServerNode In WinsServerNodeList
                             WinsServer = New DataObjectV41.Device.AdminSetting.Network.Parameter.CWinsServer
                             'Index
-                            WinsServer.Index = isNullStr(WinsServerNode.SelectNodes("//Server/Index/text()", _
-                                                                                    NamespaceManager).Item(LoopCounter))
+                            WinsServer.Index = isNullStr(WinsServerNode.SelectSingleNode("Index/text()", _
+                                                                                    NamespaceManager))
                             'IpAddress
-                            WinsServer.IpAddress = isNullStr(WinsServerNode.SelectNodes("//Server/IpAddress/text()", _
-                                                                                        NamespaceManager).Item(LoopCounter))
+                            WinsServer.IpAddress = isNullStr(WinsServerNode.SelectSingleNode("IpAddress/text()", _
+                                                                                        NamespaceManager))
                             'Priority
                             If WinsServerNode.SelectSingleNode("Priority/text()", NamespaceManager) IsNot Nothing Then
                                 WinsServer.Priority = isNullStr(WinsServerNode.SelectSingleNode("Priority/text()", NamespaceManager))
@@ -238,7 +238,7 @@ Namespace Utility
             For Each FunctionStatusNode In XmlDoc.SelectNodes("//FunctionStatusList/FunctionStatus")
                 FunctionStatus = New DataObjectV41.Device.AdminInfo.EnableFunctionInfo.CFunctionStatus
 
-                ' The same positional pairing applies here. The absolute path returns every
+                ' Positional pairing applies here. The absolute path returns every
                 ' FunctionCode and Status in the document, and Item(LoopCounter) picks the one for
                 ' this entry. If there are fewer values than entries, Item returns Nothing and
                 ' .Value throws. There is no Try in this method, so the exception reaches the
@@ -379,7 +379,7 @@ Namespace Utility
                 End If
 
                 '名称
-                nodeList = XmlDoc.SelectSingleNode("//Name")
+                nodeList = XmlDoc.SelectSingleNode("//Admin/Name")
                 If Not nodeList Is Nothing Then
                     Admin.Name = isNullStr(XmlDoc.SelectSingleNode("//Admin/Name/text()", nameSpaceManager))
                 End If
