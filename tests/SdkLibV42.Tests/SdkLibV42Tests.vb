@@ -81,6 +81,15 @@ Public Class SdkLibV42Tests
     End Sub
 
     <Fact>
+    Public Sub LoadPadsTheDnsServerListToEightEntriesAfterTheDevicesTwoServers()
+        Dim controller As CLoadController = Load(NewDeviceInfo("12345678"))
+
+        Dim servers As Device.AdminSetting.Network.Parameter.CDNSServerList = controller.Device.DeviceDataB02.DeviceAdminSetting.NetworkSetting.TcpipGeneral.Dns.DNSServerList
+        Assert.Equal(8, servers.Count)
+        Assert.Equal({"192.168.0.10", "192.168.0.11", ""}, servers.Cast(Of Device.AdminSetting.Network.Parameter.CDnsServer)().Take(3).Select(Function(s) s.IpAddress).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub WriteLeavesTheChangedEntryOnTheDevice()
         Dim info As CDeviceManagementInfo = NewDeviceInfo("12345678")
         Dim device As CDevice = Load(info).Device
