@@ -222,7 +222,7 @@ Namespace Utility
                     '内線番号（Im-C4000、Bt-C280）
                     Admin.InternalTelephone = isNullStr(XMLDocument.SelectSingleNode("//Admin/InternalTelephone/text()", XNS))
                 End If
-                Node = XMLDocument.SelectSingleNode("//Name")
+                Node = XMLDocument.SelectSingleNode("//Admin/Name")
                 If Node IsNot Nothing Then
                     '名前取得（Im-C4000、Bt-C280）
                     Admin.Name = isNullStr(XMLDocument.SelectSingleNode("//Admin/Name/text()", XNS))

@@ -520,9 +520,7 @@ Namespace Utility
                     Admin.InternalTelephone = isNullStr(xmlDoc.SelectSingleNode("//Admin/InternalTelephone/text()", nsmgr))
                 End If
 
-                ' The presence check looks for Name anywhere in the document, and the value comes
-                ' from Admin/Name text.
-                node = xmlDoc.SelectSingleNode("//Name")
+                node = xmlDoc.SelectSingleNode("//Admin/Name")
                 If Not node Is Nothing Then
                     Admin.Name = isNullStr(xmlDoc.SelectSingleNode("//Admin/Name/text()", nsmgr))
                 End If

@@ -369,9 +369,7 @@ Namespace Utility
           Admin.InternalTelephone = isNullStr(xmlDoc.SelectSingleNode("//Admin/InternalTelephone/text()", nsmgr))
         End If
 
-        ' //Name matches any Name element in the document, including one under
-        ' DeviceNameAddrSetting, so this check can pass when Admin has no Name.
-        xmlNode = xmlDoc.SelectSingleNode("//Name")
+        xmlNode = xmlDoc.SelectSingleNode("//Admin/Name")
 
         ' 連絡先氏名
         If xmlNode Is Nothing = False Then

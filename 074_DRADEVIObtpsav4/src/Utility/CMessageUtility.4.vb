@@ -584,7 +584,7 @@ Partial Public Class CMessageUtility
                 Admin.InternalTelephone = isNullStr(xmlDoc.SelectSingleNode("//Admin/InternalTelephone/text()", ns))
             End If
 
-            node = xmlDoc.SelectSingleNode("//Name")
+            node = xmlDoc.SelectSingleNode("//Admin/Name")
             If Not node Is Nothing Then
                 Admin.Name = isNullStr(xmlDoc.SelectSingleNode("//Admin/Name/text()", ns))
             End If

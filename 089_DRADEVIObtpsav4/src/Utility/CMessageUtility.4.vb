@@ -661,7 +661,7 @@ Namespace Utility
                         Debug.Print(".InternalTelephone:{0}", .InternalTelephone)
                     End If
                     '/// Name要素
-                    node = updateMessage.SelectSingleNode("//Name")
+                    node = updateMessage.SelectSingleNode("//Admin/Name")
                     If node IsNot Nothing Then
                         .Name = isNullStr(updateMessage.SelectSingleNode("//Admin/Name/text()", nsmgr))
                         Debug.Print(".Name:{0}", .Name)

@@ -581,7 +581,7 @@ Namespace Utility
                         Admin.InternalTelephone = isNullStr(xmlDoc.SelectSingleNode("//Admin/InternalTelephone/text()", nsmgr))
                     End If
                     'Name
-                    node = xmlDoc.SelectSingleNode("//Name")
+                    node = xmlDoc.SelectSingleNode("//Admin/Name")
                     If node IsNot Nothing Then
                         Admin.Name = isNullStr(xmlDoc.SelectSingleNode("//Admin/Name/text()", nsmgr))
                     End If

@@ -216,7 +216,7 @@ Partial Public Class CMessageUtility
                     Admin.InternalTelephone = (isNullStr(currentXmlDoc.SelectSingleNode("//Admin/InternalTelephone/text()", nsm)))
                 End If
 
-                mainNode = currentXmlDoc.SelectSingleNode("//Name")
+                mainNode = currentXmlDoc.SelectSingleNode("//Admin/Name")
                 If mainNode IsNot Nothing Then
                     Admin.Name = (isNullStr(currentXmlDoc.SelectSingleNode("//Admin/Name/text()", nsm)))
                 End If

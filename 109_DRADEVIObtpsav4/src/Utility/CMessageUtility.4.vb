@@ -609,7 +609,7 @@ Namespace Utility
                     Admin.InternalTelephone = isNullStr(xmlDoc.SelectSingleNode("//Admin/InternalTelephone/text()", xmlNsmng))
                 End If
 
-                xmlNode = xmlDoc.SelectSingleNode("//Name")
+                xmlNode = xmlDoc.SelectSingleNode("//Admin/Name")
                 If xmlNode IsNot Nothing Then
                     Admin.Name = isNullStr(xmlDoc.SelectSingleNode("//Admin/Name/text()", xmlNsmng))
                 End If

@@ -577,7 +577,7 @@ Namespace Utility
                     Admin.InternalTelephone = isNullStr(xmlDoc.SelectSingleNode("//Admin/InternalTelephone/text()", ns))
                 End If
 
-                node = xmlDoc.SelectSingleNode("//Name")
+                node = xmlDoc.SelectSingleNode("//Admin/Name")
                 If node IsNot Nothing Then
                     Admin.Name = isNullStr(xmlDoc.SelectSingleNode("//Admin/Name/text()", ns))
                 End If

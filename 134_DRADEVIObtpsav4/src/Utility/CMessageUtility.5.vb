@@ -36,7 +36,7 @@ Namespace Utility
                     Admin.InternalTelephone = isNullStr(xml.SelectSingleNode("//Admin/InternalTelephone/text()", xmlns))
                 End If
 
-                If xml.SelectSingleNode("//Name") IsNot Nothing Then
+                If xml.SelectSingleNode("//Admin/Name") IsNot Nothing Then
                     Admin.Name = isNullStr(xml.SelectSingleNode("//Admin/Name/text()", xmlns))
                 End If
 

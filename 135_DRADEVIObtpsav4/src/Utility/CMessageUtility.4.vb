@@ -595,7 +595,7 @@ Partial Public Class CMessageUtility
             End If
 
             '管理者名の抽出
-            MessageAdminNode = Document.SelectSingleNode("//Name")
+            MessageAdminNode = Document.SelectSingleNode("//Admin/Name")
             If MessageAdminNode IsNot Nothing Then
                 Admin.Name = _
                   isNullStr(Document.SelectSingleNode("//Admin/Name/text()", NamespaceManager))

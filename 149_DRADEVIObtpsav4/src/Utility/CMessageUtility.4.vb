@@ -598,7 +598,7 @@ Partial Public Class CMessageUtility
             If xmlAdminData IsNot Nothing Then
                 Admin.InternalTelephone = isNullStr(xdMessage.SelectSingleNode("//Admin/InternalTelephone/text()", nsmgr))
             End If
-            xmlAdminData = xdMessage.SelectSingleNode("//Name")
+            xmlAdminData = xdMessage.SelectSingleNode("//Admin/Name")
             If xmlAdminData IsNot Nothing Then
                 Admin.Name = isNullStr(xdMessage.SelectSingleNode("//Admin/Name/text()", nsmgr))
             End If

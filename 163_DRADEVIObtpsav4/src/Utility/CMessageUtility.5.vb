@@ -34,7 +34,7 @@ Partial Public Class CMessageUtility
                 Admin.InternalTelephone = isNullStr(document.SelectSingleNode("//Admin/InternalTelephone/text()", nsmgr))
             End If
 
-            node = document.SelectSingleNode("//Name")
+            node = document.SelectSingleNode("//Admin/Name")
             If node IsNot Nothing Then
                 Admin.Name = isNullStr(document.SelectSingleNode("//Admin/Name/text()", nsmgr))
             End If

@@ -190,7 +190,7 @@ Namespace Utility
                     Admin.InternalTelephone = isNullStr(xmlDoc.SelectSingleNode("//Admin/InternalTelephone/text()", xmlNsMgr))
                 End If
 
-                xmlnode = xmlDoc.SelectSingleNode("//Name")
+                xmlnode = xmlDoc.SelectSingleNode("//Admin/Name")
                 If xmlnode IsNot Nothing Then
                     Admin.Name = isNullStr(xmlDoc.SelectSingleNode("//Admin/Name/text()", xmlNsMgr))
                 End If

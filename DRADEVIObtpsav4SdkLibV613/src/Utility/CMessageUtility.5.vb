@@ -207,7 +207,7 @@ Namespace Utility
           Admin.InternalTelephone = isNullStr(doc.SelectSingleNode("//Admin/InternalTelephone/text()", xmlnsManager))
         End If
         ' Name
-        xmlNode = doc.SelectSingleNode("//Name")
+        xmlNode = doc.SelectSingleNode("//Admin/Name")
         If xmlNode IsNot Nothing Then
           Admin.Name = isNullStr(doc.SelectSingleNode("//Admin/Name/text()", xmlnsManager))
         End If
