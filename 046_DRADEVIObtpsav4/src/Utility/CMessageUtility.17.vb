@@ -194,9 +194,9 @@ Partial Public Class CMessageUtility
         Dim _Str As New System.Text.StringBuilder
 
         _Str.Append("<Fax>")
-        ' FaxID and Information values are placed without escaping. Nothing values become empty
-        ' elements.
-        _Str.Append(String.Format("<FaxID><ID>{0}</ID><Name>{1}</Name></FaxID>", PermanentFax.FaxID.ID, PermanentFax.FaxID.Name))
+        ' The FaxID name is escaped. ID and Information values are placed without escaping, and
+        ' Nothing values there become empty elements.
+        _Str.Append(String.Format("<FaxID><ID>{0}</ID><Name>{1}</Name></FaxID>", PermanentFax.FaxID.ID, ToSafeHtml(PermanentFax.FaxID.Name)))
 
         _Str.Append(String.Format("<Information><Tti>{0}</Tti><FontHeight>{1}</FontHeight><PrintReceiversName>{2}</PrintReceiversName><Rti>{3}</Rti></Information>", PermanentFax.Information.Tti, PermanentFax.Information.FontHeight, PermanentFax.Information.PrintReceiversName, PermanentFax.Information.Rti))
         _Str.Append(String.Format("<ReceiveInfoApportion>{0}</ReceiveInfoApportion>", PermanentFax.ReceiveInfoApportion))

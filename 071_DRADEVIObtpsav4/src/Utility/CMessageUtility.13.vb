@@ -35,7 +35,7 @@ Namespace Utility
 
             Dim buf As New System.Text.StringBuilder
             buf.Append("<Fax>")
-            buf.Append(String.Format("<FaxID><ID>{0}</ID><Name>{1}</Name></FaxID>", PermanentFax.FaxID.ID, PermanentFax.FaxID.Name))
+            buf.Append(String.Format("<FaxID><ID>{0}</ID><Name>{1}</Name></FaxID>", PermanentFax.FaxID.ID, ToSafeHtml(PermanentFax.FaxID.Name)))
 
             buf.Append(String.Format("<Information><Tti>{0}</Tti><PrintReceiversName>{1}</PrintReceiversName><Rti>{2}</Rti></Information>",
                          PermanentFax.Information.Tti, PermanentFax.Information.PrintReceiversName, PermanentFax.Information.Rti))
@@ -49,7 +49,7 @@ Namespace Utility
                 ' Indexes are 1-based, so a list of three entries is sent as 1, 2 and 3.
                 buf.Append(String.Format("<Index>{0}</Index>", Index + 1))
                 buf.Append(String.Format("<Entry>{0}</Entry>", PermanentFax.FaxSender.FaxSenderInfoList(Index).Entry.ToLower))
-                buf.Append(String.Format("<Name>{0}</Name>", PermanentFax.FaxSender.FaxSenderInfoList(Index).Name))
+                buf.Append(String.Format("<Name>{0}</Name>", ToSafeHtml(PermanentFax.FaxSender.FaxSenderInfoList(Index).Name)))
                 buf.Append("</FaxSenderInfo>")
             Next
             buf.Append("</FaxSenderInfoList>")

@@ -420,7 +420,7 @@ Partial Public Class CMessageUtility
 
         sb.Append("<Fax>")
         '◆FaxID
-        sb.Append(String.Format("<FaxID><ID>{0}</ID><Name>{1}</Name></FaxID>", PermanentFax.FaxID.ID, PermanentFax.FaxID.Name))
+        sb.Append(String.Format("<FaxID><ID>{0}</ID><Name>{1}</Name></FaxID>", PermanentFax.FaxID.ID, ToSafeHtml(PermanentFax.FaxID.Name)))
         '◆Information
         sb.Append(String.Format("<Information><Tti>{0}</Tti><FontHeight>{1}</FontHeight><PrintReceiversName>{2}</PrintReceiversName><Rti>{3}</Rti></Information>", _
                 PermanentFax.Information.Tti, _

@@ -433,7 +433,7 @@ Namespace Utility
             'FaxID
             'Fax Information
             msgPermanentFax.Append(String.Format("<FaxID><ID>{0}</ID><Name>{1}</Name></FaxID>", _
-                PermanentFax.FaxID.ID, PermanentFax.FaxID.Name))
+                PermanentFax.FaxID.ID, ToSafeHtml(PermanentFax.FaxID.Name)))
             msgPermanentFax.Append(String.Format("<Information><Tti>{0}</Tti><FontHeight>{1}</FontHeight><PrintReceiversName>{2}</PrintReceiversName><Rti>{3}</Rti></Information>", _
             PermanentFax.Information.Tti, PermanentFax.Information.FontHeight, _
             PermanentFax.Information.PrintReceiversName, PermanentFax.Information.Rti))

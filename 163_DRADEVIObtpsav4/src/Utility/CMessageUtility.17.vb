@@ -288,8 +288,8 @@ Partial Public Class CMessageUtility
 
         value.Append("<Fax>")
 
-        ' FaxID and Information values are inserted as stored, without ToSafeHtml.
-        value.Append(String.Format("<FaxID><ID>{0}</ID><Name>{1}</Name></FaxID>", PermanentFax.FaxID.ID, PermanentFax.FaxID.Name))
+        ' The FaxID ID and Information values are inserted as stored, without ToSafeHtml.
+        value.Append(String.Format("<FaxID><ID>{0}</ID><Name>{1}</Name></FaxID>", PermanentFax.FaxID.ID, ToSafeHtml(PermanentFax.FaxID.Name)))
         value.Append(String.Format("<Information><Tti>{0}</Tti><FontHeight>{1}</FontHeight><PrintReceiversName>{2}</PrintReceiversName><Rti>{3}</Rti></Information>", PermanentFax.Information.Tti, PermanentFax.Information.FontHeight, PermanentFax.Information.PrintReceiversName, PermanentFax.Information.Rti))
 
         value.Append("<FaxSender>")

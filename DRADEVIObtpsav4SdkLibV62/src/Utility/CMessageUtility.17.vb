@@ -19,9 +19,9 @@ Namespace Utility
             Dim i As Integer
             Dim sb As New System.Text.StringBuilder
             sb.Append("<Fax>")
-            ' FaxID, Information and the apportion values are inserted without ToSafeHtml, unlike
+            ' The FaxID ID, Information and the apportion values are inserted without ToSafeHtml, unlike
             ' the FaxSender text below, so they reach the XML exactly as stored.
-            sb.Append(String.Format("<FaxID><ID>{0}</ID><Name>{1}</Name></FaxID>", PermanentFax.FaxID.ID, PermanentFax.FaxID.Name))
+            sb.Append(String.Format("<FaxID><ID>{0}</ID><Name>{1}</Name></FaxID>", PermanentFax.FaxID.ID, ToSafeHtml(PermanentFax.FaxID.Name)))
             sb.Append(String.Format("<Information><Tti>{0}</Tti><FontHeight>{1}</FontHeight><PrintReceiversName>{2}</PrintReceiversName><Rti>{3}</Rti></Information>", _
                                         PermanentFax.Information.Tti, _
                                         PermanentFax.Information.FontHeight, _
