@@ -382,7 +382,7 @@ Partial Public Class CMessageUtility
 
             'CardType2は’Default’の状態
 
-            If oDeviceAuthData.AuthDataType <> CAuthDeviceSetting.AuthDataTypeEnum.None Then
+            If oDeviceAuthData.AuthDataType <> CAuthDeviceSetting.AuthDataTypeEnum.None AndAlso oDeviceAuthData.CardAuthSetting IsNot Nothing Then
                 If oDeviceAuthData.CardAuthSetting.CardType2 Is Nothing OrElse oDeviceAuthData.CardAuthSetting.CardType2.Length = 0 Then
                     oDeviceAuthData.CardAuthSetting.CardType2 = Nothing
                 End If

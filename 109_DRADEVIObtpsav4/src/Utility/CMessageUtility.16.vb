@@ -448,7 +448,7 @@ Partial Public Class CMessageUtility
             '/* R2XVC5021VAUS起票対応 End                         */
             '/*****************************************************/
 
-            If SaveSetting.AuthDataType <> CAuthDeviceSetting.AuthDataTypeEnum.NONE Then
+            If SaveSetting.AuthDataType <> CAuthDeviceSetting.AuthDataTypeEnum.NONE AndAlso SaveSetting.CardAuthSetting IsNot Nothing Then
                 ' An empty CardType2 is turned into Nothing, so empty and missing are treated
                 ' alike.
                 If SaveSetting.CardAuthSetting.CardType2 Is Nothing OrElse SaveSetting.CardAuthSetting.CardType2.Length = 0 Then

@@ -393,10 +393,9 @@ Partial Public Class CMessageUtility
                     End If
             End Select
 
-            ' Every type but Unknown needs CardAuthSetting to be non-null here. Only Unknown
-            ' clears it above, which is why it is left out. An empty CardType2 is treated the same
-            ' as a missing one.
-            If Tmp.AuthDataType <> DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
+            ' Unknown and any other type whose CardAuthSetting was cleared above skip this block.
+            ' An empty CardType2 is treated the same as a missing one.
+            If Tmp.AuthDataType <> DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric AndAlso Tmp.CardAuthSetting IsNot Nothing Then
                 If Tmp.CardAuthSetting.CardType2 Is Nothing OrElse Tmp.CardAuthSetting.CardType2.Length = 0 Then
                     Tmp.CardAuthSetting.CardType2 = Nothing
                 End If

@@ -150,8 +150,8 @@ Namespace Utility
 
         End Select
 
-        ' Only e00_None skips this block; its CardAuthSetting was cleared above.
-        If work.AuthDataType <> CAuthDeviceSetting.AuthDataTypeEnum.None Then
+        ' e00_None and any type whose CardAuthSetting was cleared above skip this block.
+        If work.AuthDataType <> CAuthDeviceSetting.AuthDataTypeEnum.None AndAlso work.CardAuthSetting IsNot Nothing Then
           ' An empty CardType2 is treated the same as an unset one.
           If work.CardAuthSetting.CardType2 Is Nothing OrElse work.CardAuthSetting.CardType2.Length = 0 Then
             work.CardAuthSetting.CardType2 = Nothing
