@@ -407,7 +407,9 @@ Partial Public Class CMessageUtility
                 End If
                 ReferLicenceGroup.ReferPossibleLevel = xmlDoc.SelectSingleNode("//ReferLicenceGroup/ReferPossibleLevel/text()").Value
             End If
+            Return True
         Catch _ex As Exception
+            Return False
         End Try
     End Function
 

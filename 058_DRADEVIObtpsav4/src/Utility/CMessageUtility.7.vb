@@ -536,7 +536,9 @@ Namespace Utility
                     ReferLicenceGroup.ReferPossibleLevel = xmlDoc.SelectSingleNode("//ReferLicenceGroup/ReferPossibleLevel/text()").Value
                 End If
 
+                Return True
             Catch ex As Exception
+                Return False
             End Try
 
         End Function

@@ -399,7 +399,9 @@ Namespace Utility
                     End With
                 End If
 
+                Return True
             Catch ex As Exception
+                Return False
             End Try
         End Function
 

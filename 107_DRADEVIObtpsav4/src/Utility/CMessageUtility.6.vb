@@ -313,8 +313,8 @@ Partial Public Class CMessageUtility
             For Each child As XmlNode In xmllist
                 referLicenceGroup = New Device.AdminSetting.Permanent.Parameter.CReferLicenceGroup()
                 ' Each group is reparsed from its own OuterXml, so the "//" paths inside
-                ' SetReferLicenceGroup see only this one group. Its return value is always False
-                ' and is ignored here.
+                ' SetReferLicenceGroup see only this one group. Its return value is ignored
+                ' here.
                 SetReferLicenceGroup(child.OuterXml, MessageNamespace, referLicenceGroup)
                 ' Errors inside SetReferLicenceGroup are swallowed there, so a group with missing
                 ' fields is still added with only the fields read before the failure.
@@ -381,7 +381,7 @@ Partial Public Class CMessageUtility
     ''' <param name="xmlMessage">原稿XML</param>
     ''' <param name="MessageNamespace">原稿名前空間</param>
     ''' <param name="ReferLicenceGroup">参照グループ情報</param>
-    ''' <returns>常にFalse</returns>
+    ''' <returns>成否</returns>
     ''' <remarks></remarks>
     Public Shared Function SetReferLicenceGroup _
         (ByVal xmlMessage As String, _
@@ -412,13 +412,12 @@ Partial Public Class CMessageUtility
                     ReferLicenceGroup.ReferGroupName = ""
                 End If
 
-                ' No Return statement is reached, so this function always returns False whatever
-                ' it reads.
                 ReferLicenceGroup.ReferPossibleLevel = _
                     xmlDocument.SelectSingleNode("//ReferLicenceGroup/ReferPossibleLevel/text()").Value
             End If
+            Return True
         Catch ex As Exception
-
+            Return False
         End Try
     End Function
 #End Region

@@ -497,8 +497,9 @@ Partial Public Class CMessageUtility
                 ReferLicenceGroup.ReferPossibleLevel = xmldoc.SelectSingleNode("//ReferLicenceGroup/ReferPossibleLevel/text()").Value
 
             End If
+            Return True
         Catch ex As Exception
-
+            Return False
         End Try
     End Function
 

@@ -211,7 +211,9 @@ Namespace Utility
                     'Create change IWS-300008 End
                     ReferLicenceGroup.ReferPossibleLevel = xmlDoc.SelectSingleNode("//ReferLicenceGroup/ReferPossibleLevel/text()").Value
                 End If
+                Return True
             Catch ex As Exception
+                Return False
             End Try
         End Function
 

@@ -171,7 +171,9 @@ Namespace Utility
 
                     ReferLicenceGroup.ReferPossibleLevel = xmlDocument.SelectSingleNode("//ReferLicenceGroup/ReferPossibleLevel/text()").Value
                 End If
+                Return True
             Catch ex As Exception
+                Return False
             End Try
 
         End Function

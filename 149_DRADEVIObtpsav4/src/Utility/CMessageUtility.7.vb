@@ -557,9 +557,9 @@ Partial Public Class CMessageUtility
                 ReferLicenceGroup.ReferPossibleLevel = xmlDoc.SelectSingleNode("//ReferLicenceGroup/ReferPossibleLevel/text()").Value
             End If
 
+            Return True
         Catch ex As Exception
-            'do nothing
-
+            Return False
         End Try
 
     End Function

@@ -116,8 +116,9 @@ Namespace Utility
                     End If
                     ReferLicenceGroup.ReferPossibleLevel = objXmlDoc.SelectSingleNode("//ReferLicenceGroup/ReferPossibleLevel/text()").Value
                 End If
+                Return True
             Catch ex As Exception
-
+                Return False
             End Try
         End Function
 #End Region

@@ -377,8 +377,9 @@ Namespace Utility
                     End If
                     ReferLicenceGroup.ReferPossibleLevel = xmlDocument.SelectSingleNode("//ReferLicenceGroup/ReferPossibleLevel/text()").Value
                 End If
+                Return True
             Catch ex As Exception
-
+                Return False
             End Try
 
         End Function
