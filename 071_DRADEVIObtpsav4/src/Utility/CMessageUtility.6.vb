@@ -62,10 +62,9 @@ Namespace Utility
                 box.SearchKey = objDom.SelectSingleNode("//BoxInfo/SearchKey/text()").Value
 
                 nodeBoxInfo = objDom.SelectSingleNode("//BoxInfo/UserName")
-                ' This checks only that the element exists. An empty UserName element has no text
-                ' node, so the next line throws and the call returns False. TrackID behaves the
-                ' same way.
-                If nodeBoxInfo IsNot Nothing Then
+                ' An empty UserName or TrackID element has no text node and is skipped, as an
+                ' empty ServerName is, keeping the previous value in box.
+                If nodeBoxInfo IsNot Nothing AndAlso objDom.SelectSingleNode("//BoxInfo/UserName/text()") IsNot Nothing Then
                     box.CreateInf.UserName = objDom.SelectSingleNode("//BoxInfo/UserName/text()").Value
                 End If
 
@@ -78,7 +77,7 @@ Namespace Utility
                 End If
 
                 nodeBoxInfo = objDom.SelectSingleNode("//BoxInfo/TrackID")
-                If nodeBoxInfo IsNot Nothing Then
+                If nodeBoxInfo IsNot Nothing AndAlso objDom.SelectSingleNode("//BoxInfo/TrackID/text()") IsNot Nothing Then
                     box.TrackID = objDom.SelectSingleNode("//BoxInfo/TrackID/text()").Value
                 End If
 

@@ -162,7 +162,7 @@ ByRef ProgramKeyCollection As DataObjectV55.Device.Address.CProgramKeyCollection
 
                     'ユーザー名
                     node = xmlDoc.SelectSingleNode("//BoxInfo/UserName")
-                    If Not node Is Nothing Then
+                    If Not node Is Nothing AndAlso xmlDoc.SelectSingleNode("//BoxInfo/UserName/text()") IsNot Nothing Then
                         box.CreateInf.UserName = _
                             xmlDoc.SelectSingleNode("//BoxInfo/UserName/text()").Value
                     End If
@@ -180,7 +180,7 @@ ByRef ProgramKeyCollection As DataObjectV55.Device.Address.CProgramKeyCollection
 					
                     'トラックID
                     node = xmlDoc.SelectSingleNode("//BoxInfo/TrackID")
-                    If Not node Is Nothing Then
+                    If Not node Is Nothing AndAlso xmlDoc.SelectSingleNode("//BoxInfo/TrackID/text()") IsNot Nothing Then
                         box.TrackID = _
                             xmlDoc.SelectSingleNode("//BoxInfo/TrackID/text()").Value
                     End If

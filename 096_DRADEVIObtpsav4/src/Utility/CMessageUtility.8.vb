@@ -164,9 +164,9 @@ Namespace Utility
                     box.ComInf.BoxName = doc.SelectSingleNode("//BoxInfo/Name/text()").Value
                     box.SearchKey = doc.SelectSingleNode("//BoxInfo/SearchKey/text()").Value
                     node = doc.SelectSingleNode("//BoxInfo/UserName")
-                    ' An empty UserName element has no text node and ends in the Catch as well.
+                    ' An empty UserName element has no text node and is skipped, keeping the previous value.
                     ' ServerName checks the text node first, so an empty element is skipped.
-                    If node IsNot Nothing Then box.CreateInf.UserName = doc.SelectSingleNode("//BoxInfo/UserName/text()").Value
+                    If node IsNot Nothing AndAlso doc.SelectSingleNode("//BoxInfo/UserName/text()") IsNot Nothing Then box.CreateInf.UserName = doc.SelectSingleNode("//BoxInfo/UserName/text()").Value
                     node = doc.SelectSingleNode("//BoxInfo/ServerName")
                     If node IsNot Nothing Then
                         If doc.SelectSingleNode("//BoxInfo/ServerName/text()") IsNot Nothing Then
@@ -174,7 +174,7 @@ Namespace Utility
                         End If
                     End If
                     node = doc.SelectSingleNode("//BoxInfo/TrackID")
-                    If node IsNot Nothing Then
+                    If node IsNot Nothing AndAlso doc.SelectSingleNode("//BoxInfo/TrackID/text()") IsNot Nothing Then
                         box.TrackID = doc.SelectSingleNode("//BoxInfo/TrackID/text()").Value
                     End If
                     If doc.SelectSingleNode("//BoxInfo/CreatorName/text()") IsNot Nothing Then

@@ -753,7 +753,7 @@ Partial Public Class CMessageUtility
                 ' UserName, ServerName and TrackID are optional. When absent, the box keeps the
                 ' values it already had.
                 xmlNode = xmlDocument.SelectSingleNode("//BoxInfo/UserName")
-                If Not xmlNode Is Nothing Then
+                If Not xmlNode Is Nothing AndAlso xmlDocument.SelectSingleNode("//BoxInfo/UserName/text()") IsNot Nothing Then
                     box.CreateInf.UserName = xmlDocument.SelectSingleNode("//BoxInfo/UserName/text()").Value
                 End If
                 xmlNode = xmlDocument.SelectSingleNode("//BoxInfo/ServerName")
@@ -761,7 +761,7 @@ Partial Public Class CMessageUtility
                     box.ServerName = xmlDocument.SelectSingleNode("//BoxInfo/ServerName/text()").Value
                 End If
                 xmlNode = xmlDocument.SelectSingleNode("//BoxInfo/TrackID")
-                If Not xmlNode Is Nothing Then
+                If Not xmlNode Is Nothing AndAlso xmlDocument.SelectSingleNode("//BoxInfo/TrackID/text()") IsNot Nothing Then
                     box.TrackID = xmlDocument.SelectSingleNode("//BoxInfo/TrackID/text()").Value
                 End If
                 box.CreateInf.CreatorName = xmlDocument.SelectSingleNode("//BoxInfo/CreatorName/text()").Value

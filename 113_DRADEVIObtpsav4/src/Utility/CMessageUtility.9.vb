@@ -90,9 +90,8 @@ Partial Public Class CMessageUtility
                 box.ComInf.BoxName = xml.SelectSingleNode("//BoxInfo/Name/text()").Value
                 box.SearchKey = xml.SelectSingleNode("//BoxInfo/SearchKey/text()").Value
                 newNodeListHeader = xml.SelectSingleNode("//BoxInfo/UserName")
-                If newNodeListHeader IsNot Nothing Then
-                    ' A UserName element that is present but empty throws. ServerName below allows
-                    ' an empty element.
+                If newNodeListHeader IsNot Nothing AndAlso xml.SelectSingleNode("//BoxInfo/UserName/text()") IsNot Nothing Then
+                    ' An empty UserName element is skipped, as an empty ServerName below is.
                     box.CreateInf.UserName = xml.SelectSingleNode("//BoxInfo/UserName/text()").Value
                 End If
                 newNodeListHeader = xml.SelectSingleNode("//BoxInfo/ServerName")
@@ -103,8 +102,8 @@ Partial Public Class CMessageUtility
                 End If
 
                 newNodeListHeader = xml.SelectSingleNode("//BoxInfo/TrackID")
-                If newNodeListHeader IsNot Nothing Then
-                    ' A TrackID element that is present but empty throws.
+                If newNodeListHeader IsNot Nothing AndAlso xml.SelectSingleNode("//BoxInfo/TrackID/text()") IsNot Nothing Then
+                    ' An empty TrackID element is skipped.
                     box.TrackID = xml.SelectSingleNode("//BoxInfo/TrackID/text()").Value
                 End If
                 If xml.SelectSingleNode("//BoxInfo/CreatorName/text()") IsNot Nothing Then

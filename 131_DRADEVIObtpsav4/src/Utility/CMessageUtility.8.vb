@@ -92,9 +92,8 @@ Partial Public Class CMessageUtility
                 box.ComInf.BoxName = doc.SelectSingleNode("//BoxInfo/Name/text()").Value
                 box.SearchKey = doc.SelectSingleNode("//BoxInfo/SearchKey/text()").Value
                 node = doc.SelectSingleNode("//BoxInfo/UserName")
-                ' These two only check that the element exists. If the element is present but
-                ' empty, text() is Nothing and the call ends in the Catch with False.
-                If Not (node Is Nothing) Then
+                ' These two check the element and its text, so an empty element is skipped.
+                If Not (node Is Nothing) AndAlso doc.SelectSingleNode("//BoxInfo/UserName/text()") IsNot Nothing Then
                     box.CreateInf.UserName = doc.SelectSingleNode("//BoxInfo/UserName/text()").Value
                 End If
                 node = doc.SelectSingleNode("//BoxInfo/ServerName")
@@ -102,7 +101,7 @@ Partial Public Class CMessageUtility
                     box.ServerName = doc.SelectSingleNode("//BoxInfo/ServerName/text()").Value
                 End If
                 node = doc.SelectSingleNode("//BoxInfo/TrackID")
-                If Not (node Is Nothing) Then
+                If Not (node Is Nothing) AndAlso doc.SelectSingleNode("//BoxInfo/TrackID/text()") IsNot Nothing Then
                     box.TrackID = doc.SelectSingleNode("//BoxInfo/TrackID/text()").Value
                 End If
                 If Not doc.SelectSingleNode("//BoxInfo/CreatorName/text()") Is Nothing Then

@@ -489,7 +489,7 @@ Namespace Utility
 
                     box.SearchKey = xmlDoc.SelectSingleNode("//BoxInfo/SearchKey/text()").Value
 
-                    If Not xmlDoc.SelectSingleNode("//BoxInfo/UserName") Is Nothing Then
+                    If Not xmlDoc.SelectSingleNode("//BoxInfo/UserName") Is Nothing AndAlso xmlDoc.SelectSingleNode("//BoxInfo/UserName/text()") IsNot Nothing Then
                         box.CreateInf.UserName = xmlDoc.SelectSingleNode("//BoxInfo/UserName/text()").Value
                     End If
 
@@ -500,7 +500,7 @@ Namespace Utility
                         End If
                     End If
 
-                    If Not xmlDoc.SelectSingleNode("//BoxInfo/TrackID") Is Nothing Then
+                    If Not xmlDoc.SelectSingleNode("//BoxInfo/TrackID") Is Nothing AndAlso xmlDoc.SelectSingleNode("//BoxInfo/TrackID/text()") IsNot Nothing Then
                         box.TrackID = xmlDoc.SelectSingleNode("//BoxInfo/TrackID/text()").Value
                     End If
                     ' Optional fields that are absent keep whatever value box already held.

@@ -143,10 +143,10 @@ Namespace Utility
                     box.SearchKey = _
                         xmlDoc.SelectSingleNode("//BoxInfo/SearchKey/text()").Value
 
-                    ' Only the element is checked here. An empty UserName element has no text
-                    ' node, so reading it throws and the call returns False.
+                    ' An empty UserName element has no text node and is skipped, keeping the
+                    ' previous value.
                     xmlNodeApp = xmlDoc.SelectSingleNode("//BoxInfo/UserName")
-                    If xmlNodeApp IsNot Nothing Then
+                    If xmlNodeApp IsNot Nothing AndAlso xmlDoc.SelectSingleNode("//BoxInfo/UserName/text()") IsNot Nothing Then
                         box.CreateInf.UserName = _
                             xmlDoc.SelectSingleNode("//BoxInfo/UserName/text()").Value
                     End If
@@ -160,7 +160,7 @@ Namespace Utility
                     End If
 
                     xmlNodeApp = xmlDoc.SelectSingleNode("//BoxInfo/TrackID")
-                    If xmlNodeApp IsNot Nothing Then
+                    If xmlNodeApp IsNot Nothing AndAlso xmlDoc.SelectSingleNode("//BoxInfo/TrackID/text()") IsNot Nothing Then
                         box.TrackID = xmlDoc.SelectSingleNode("//BoxInfo/TrackID/text()").Value
                     End If
 

@@ -332,16 +332,15 @@ Namespace Utility
                     box.ComInf.BoxAttribute.BoxType = objXmlDoc.SelectSingleNode("//BoxInfo/BoxAttribute/Type/text()").Value
                     box.ComInf.BoxName = objXmlDoc.SelectSingleNode("//BoxInfo/Name/text()").Value
                     box.SearchKey = objXmlDoc.SelectSingleNode("//BoxInfo/SearchKey/text()").Value
-                    ' This checks the element but reads its text node, so an empty UserName
-                    ' element throws. ServerName below checks both.
-                    If objXmlDoc.SelectSingleNode("//BoxInfo/UserName") IsNot Nothing Then
+                    ' An empty UserName element is skipped. ServerName below checks both as well.
+                    If objXmlDoc.SelectSingleNode("//BoxInfo/UserName") IsNot Nothing AndAlso objXmlDoc.SelectSingleNode("//BoxInfo/UserName/text()") IsNot Nothing Then
                         box.CreateInf.UserName = objXmlDoc.SelectSingleNode("//BoxInfo/UserName/text()").Value
                     End If
                     If objXmlDoc.SelectSingleNode("//BoxInfo/ServerName") IsNot Nothing AndAlso _
                         objXmlDoc.SelectSingleNode("//BoxInfo/ServerName/text()") IsNot Nothing Then
                         box.ServerName = objXmlDoc.SelectSingleNode("//BoxInfo/ServerName/text()").Value
                     End If
-                    If objXmlDoc.SelectSingleNode("//BoxInfo/TrackID") IsNot Nothing Then
+                    If objXmlDoc.SelectSingleNode("//BoxInfo/TrackID") IsNot Nothing AndAlso objXmlDoc.SelectSingleNode("//BoxInfo/TrackID/text()") IsNot Nothing Then
                         box.TrackID = objXmlDoc.SelectSingleNode("//BoxInfo/TrackID/text()").Value
                     End If
 

@@ -771,7 +771,7 @@ Partial Public Class CMessageUtility
                 ' UserName, ServerName and TrackID are optional. When the element is absent, the
                 ' field keeps its prior value.
                 TmpNode = XMLDoc.SelectSingleNode("//BoxInfo/UserName")
-                If TmpNode IsNot Nothing Then
+                If TmpNode IsNot Nothing AndAlso XMLDoc.SelectSingleNode("//BoxInfo/UserName/text()") IsNot Nothing Then
                     box.CreateInf.UserName = _
                     XMLDoc.SelectSingleNode( _
                                 "//BoxInfo/UserName/text()").Value
@@ -785,7 +785,7 @@ Partial Public Class CMessageUtility
                 End If
 
                 TmpNode = XMLDoc.SelectSingleNode("//BoxInfo/TrackID")
-                If TmpNode IsNot Nothing Then
+                If TmpNode IsNot Nothing AndAlso XMLDoc.SelectSingleNode("//BoxInfo/TrackID/text()") IsNot Nothing Then
                     box.TrackID = _
                    XMLDoc.SelectSingleNode( _
                                "//BoxInfo/TrackID/text()").Value

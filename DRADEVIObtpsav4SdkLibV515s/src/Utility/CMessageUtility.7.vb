@@ -409,9 +409,9 @@ Namespace Utility
 
                     'ユーザー名
                     Dim node As XmlNode = xmlDocument.SelectSingleNode("//BoxInfo/UserName")
-                    ' This checks the element, not its text. An empty UserName therefore throws
-                    ' and the whole box returns False. TrackID behaves the same way.
-                    If node IsNot Nothing Then
+                    ' An empty UserName or TrackID element has no text node and is skipped, as an
+                    ' empty ServerName is, keeping the previous value in box.
+                    If node IsNot Nothing AndAlso xmlDocument.SelectSingleNode("//BoxInfo/UserName/text()") IsNot Nothing Then
                         box.CreateInf.UserName = xmlDocument.SelectSingleNode("//BoxInfo/UserName/text()").Value
                     End If
 
@@ -427,7 +427,7 @@ Namespace Utility
 
                     'トラックID
                     node = xmlDocument.SelectSingleNode("//BoxInfo/TrackID")
-                    If node IsNot Nothing Then
+                    If node IsNot Nothing AndAlso xmlDocument.SelectSingleNode("//BoxInfo/TrackID/text()") IsNot Nothing Then
                         box.TrackID = xmlDocument.SelectSingleNode("//BoxInfo/TrackID/text()").Value
                     End If
 

@@ -104,11 +104,10 @@ Namespace Utility
 
                     ''Add function GenFormatAutoCnv() as common attribute in hard disck box  - start
                     box.SearchKey = xmlDocument.SelectSingleNode("//BoxInfo/SearchKey/text()").Value
-                    ' UserName and TrackID test only that the element exists, so an element that
-                    ' is present but empty still throws and ends the call with False. ServerName
-                    ' below also tests for text and is skipped when empty.
+                    ' An empty UserName or TrackID element has no text node and is skipped, as an
+                    ' empty ServerName is, keeping the previous value in box.
                     node = xmlDocument.SelectSingleNode("//BoxInfo/UserName")
-                    If Not node Is Nothing Then
+                    If Not node Is Nothing AndAlso xmlDocument.SelectSingleNode("//BoxInfo/UserName/text()") IsNot Nothing Then
                         box.CreateInf.UserName = xmlDocument.SelectSingleNode("//BoxInfo/UserName/text()").Value
                     End If
 
@@ -120,7 +119,7 @@ Namespace Utility
                     End If
 
                     node = xmlDocument.SelectSingleNode("//BoxInfo/TrackID")
-                    If Not node Is Nothing Then
+                    If Not node Is Nothing AndAlso xmlDocument.SelectSingleNode("//BoxInfo/TrackID/text()") IsNot Nothing Then
                         box.TrackID = xmlDocument.SelectSingleNode("//BoxInfo/TrackID/text()").Value
                     End If
 

@@ -134,9 +134,9 @@ Namespace Utility
                     box.SearchKey = xmlDoc.SelectSingleNode("//BoxInfo/SearchKey/text()").Value
                     '拡張タグ領域にて存在するがOptionalにつき、取得時に存在チェックする
                     root = xmlDoc.SelectSingleNode("//BoxInfo/UserName")
-                    ' Only the element is checked. An empty UserName element has no text node and
-                    ' ends in the False path, and TrackID behaves the same way.
-                    If root IsNot Nothing Then
+                    ' An empty UserName or TrackID element has no text node and is skipped, as an
+                    ' empty ServerName is, keeping the previous value in box.
+                    If root IsNot Nothing AndAlso xmlDoc.SelectSingleNode("//BoxInfo/UserName/text()") IsNot Nothing Then
                         box.CreateInf.UserName = xmlDoc.SelectSingleNode("//BoxInfo/UserName/text()").Value
                     End If
                     root = xmlDoc.SelectSingleNode("//BoxInfo/ServerName")
@@ -146,7 +146,7 @@ Namespace Utility
                         box.ServerName = xmlDoc.SelectSingleNode("//BoxInfo/ServerName/text()").Value
                     End If
                     root = xmlDoc.SelectSingleNode("//BoxInfo/TrackID")
-                    If root IsNot Nothing Then
+                    If root IsNot Nothing AndAlso xmlDoc.SelectSingleNode("//BoxInfo/TrackID/text()") IsNot Nothing Then
                         box.TrackID = xmlDoc.SelectSingleNode("//BoxInfo/TrackID/text()").Value
                     End If
                     If xmlDoc.SelectSingleNode("//BoxInfo/CreatorName/text()") IsNot Nothing Then
