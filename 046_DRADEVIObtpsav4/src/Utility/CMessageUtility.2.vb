@@ -190,9 +190,9 @@ Namespace Utility
                 Dim iCounts As Integer = 0
                 Dim xnl As Xml.XmlNodeList = doc.SelectNodes("//TrackCounterList/TrackCounter")
                 For Each xn As Xml.XmlNode In xnl
-                    ' iCounts selects the TrackID at the same position as xn, so it must advance
-                    ' on every pass, whether or not the ID is found.
-                    Dim trackID = xn.SelectNodes("//TrackCounter/TrackID/text()", nsmgr).Item(iCounts).Value
+                    ' The path is relative, so xn reads only its own TrackID. A TrackCounter
+                    ' without TrackID text gives "" and is skipped.
+                    Dim trackID = If(xn.SelectSingleNode("TrackID/text()", nsmgr) Is Nothing, "", xn.SelectSingleNode("TrackID/text()", nsmgr).Value)
                     Dim exist As Boolean = False
                     ' IDs missing from htTrackList are skipped but still counted in the return
                     ' value.

@@ -53,7 +53,7 @@ Namespace Utility
                 For Each trackCounter As XmlNode In resNodeLst
 
                     'トラックIDの値を取得
-                    trackIdFromMachineStr = trackCounter.SelectNodes("//TrackCounter/TrackID/text()", nsmgr).Item(i).Value
+                    trackIdFromMachineStr = If(trackCounter.SelectSingleNode("TrackID/text()", nsmgr) Is Nothing, "", trackCounter.SelectSingleNode("TrackID/text()", nsmgr).Value)
                     IsTrackId = False
 
                     'TrackListに指定のトラックIDが存在するか

@@ -50,7 +50,7 @@ Partial Public Class CMessageUtility
                 ' TrackCounter elements, the second one reads TrackID item 1.
                 For Each xmlTC As XmlNode In xmlNodeTCList
                     '１対１で取得する
-                    Dim TrackIDStr As String = xmlTC.SelectNodes("//TrackCounter/TrackID/text()", nsmgr).Item(Cnt).Value
+                    Dim TrackIDStr As String = If(xmlTC.SelectSingleNode("TrackID/text()", nsmgr) Is Nothing, "", xmlTC.SelectSingleNode("TrackID/text()", nsmgr).Value)
                     Dim intTrackID As Integer = 0
                     isHashtable = False
 

@@ -57,11 +57,9 @@ Namespace Utility
                     i = 0
                     xnListNode = doc.SelectNodes("//TrackCounterList/TrackCounter")
                     For Each xnNodeChild In xnListNode
-                        ' i is this TrackCounter's position in document order, so the i-th TrackID
-                        ' text node across the whole document is taken. Every TrackCounter needs
-                        ' exactly one non-empty TrackID. Otherwise positions shift, or Item(i) is
-                        ' Nothing and .Value throws into the catch.
-                        strKey = xnNodeChild.SelectNodes("//TrackCounter/TrackID/text()", nsMgr).Item(i).Value
+                        ' The path is relative, so xnNodeChild reads only its own TrackID. A TrackCounter
+                        ' without TrackID text gives "" and is skipped.
+                        strKey = If(xnNodeChild.SelectSingleNode("TrackID/text()", nsMgr) Is Nothing, "", xnNodeChild.SelectSingleNode("TrackID/text()", nsMgr).Value)
                         Exist = False
                         Exist = htTrackList.Contains(strKey)
                         If (Exist) Then

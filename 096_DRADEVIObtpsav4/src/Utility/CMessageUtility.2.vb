@@ -41,10 +41,9 @@ Namespace Utility
                 j = 0
                 trackList = doc.SelectNodes("//TrackCounterList/TrackCounter")
                 For Each node As XmlNode In trackList
-                    ' The path starts with "//", so it searches the whole document, not just this
-                    ' node. Item(j) picks the j-th TrackID in the document, which only belongs to
-                    ' this node while j stays in step with the loop.
-                    strTrackID = DirectCast(node.SelectNodes("//TrackCounter/TrackID/text()", mgr).Item(j), XmlNode).Value
+                    ' The path is relative, so node reads only its own TrackID. A TrackCounter
+                    ' without TrackID text gives "" and is skipped.
+                    strTrackID = If(node.SelectSingleNode("TrackID/text()", mgr) Is Nothing, "", node.SelectSingleNode("TrackID/text()", mgr).Value)
                     bFlg = False
                     ' TrackIDs missing from htTrackList are skipped, but the return value still
                     ' counts them.

@@ -76,12 +76,9 @@ Namespace Utility
 
                 For Each Node In NodeList
 
-                    ' The path starts with "//", so it searches the whole message rather than the
-                    ' current node, and the trackloop-th TrackID text is taken. This pairing holds
-                    ' only while every TrackCounter has exactly one non-empty TrackID in document
-                    ' order. A TrackCounter without one shifts every later ID by one, and running
-                    ' past the end makes Item return Nothing, so the catch returns False.
-                    trackid = Node.SelectNodes("//TrackCounter/TrackID/text()", mgr).Item(trackloop).Value
+                    ' The path is relative, so Node reads only its own TrackID. A TrackCounter
+                    ' without TrackID text gives "" and is skipped.
+                    trackid = If(Node.SelectSingleNode("TrackID/text()", mgr) Is Nothing, "", Node.SelectSingleNode("TrackID/text()", mgr).Value)
 
                     trackFlg = False
 
@@ -109,9 +106,9 @@ Namespace Utility
                             'for ver3.2.2
                             RootNode = Node.SelectSingleNode("TotalCounterList")
                             If RootNode IsNot Nothing Then
-                                ' The old list is dropped and rebuilt only when the message
-                                ' carries this list element. When it is absent, the counters
-                                ' stored from earlier messages are kept unchanged.
+                                ' The old list is dropped and rebuilt only when this TrackCounter carries
+                                ' this list element. When it is absent, the counters stored from earlier
+                                ' messages are kept unchanged.
                                 .TotalCounterList = Nothing
                                 .TotalCounterList = New CTypeCounterCollection()
 
@@ -120,13 +117,10 @@ Namespace Utility
                                 counterLoop = 0
                                 For Each nodeVal As XmlNode In CounterNodeList
                                     typeCounterObj = New CTypeCounter
-                                    ' Type and Count are paired with each Counter by position: the
-                                    ' counterLoop-th Type text and the counterLoop-th Count text
-                                    ' go into one object. Each Counter therefore needs exactly one
-                                    ' non-empty Type and one non-empty Count, or later entries
-                                    ' pair wrongly or the call fails.
-                                    typeCounterObj.CounterType = Node.SelectNodes("TotalCounterList/Counter/Type/text()", mgr).Item(counterLoop).Value
-                                    typeCounterObj.Count = Node.SelectNodes("TotalCounterList/Counter/Count/text()", mgr).Item(counterLoop).Value
+                                    ' Type and Count are read from this Counter. Each Counter needs a non-empty
+                                    ' Type and Count, or the call fails.
+                                    typeCounterObj.CounterType = nodeVal.SelectSingleNode("Type/text()", mgr).Value
+                                    typeCounterObj.Count = nodeVal.SelectSingleNode("Count/text()", mgr).Value
                                     .TotalCounterList.Add(typeCounterObj)
                                     counterLoop += 1
 
@@ -146,8 +140,8 @@ Namespace Utility
                                 For Each nodeVal As XmlNode In CounterNodeList
 
                                     typeCounterObj = New CTypeCounter
-                                    typeCounterObj.CounterType = Node.SelectNodes("CopyCounterList/Counter/Type/text()", mgr).Item(counterLoop).Value
-                                    typeCounterObj.Count = Node.SelectNodes("CopyCounterList/Counter/Count/text()", mgr).Item(counterLoop).Value
+                                    typeCounterObj.CounterType = nodeVal.SelectSingleNode("Type/text()", mgr).Value
+                                    typeCounterObj.Count = nodeVal.SelectSingleNode("Count/text()", mgr).Value
                                     .CopyCounterList.Add(typeCounterObj)
                                     counterLoop += 1
 
@@ -166,8 +160,8 @@ Namespace Utility
                                 counterLoop = 0
                                 For Each nodeVal As XmlNode In CounterNodeList
                                     typeCounterObj = New CTypeCounter
-                                    typeCounterObj.CounterType = Node.SelectNodes("PrintCounterList/Counter/Type/text()", mgr).Item(counterLoop).Value
-                                    typeCounterObj.Count = Node.SelectNodes("PrintCounterList/Counter/Count/text()", mgr).Item(counterLoop).Value
+                                    typeCounterObj.CounterType = nodeVal.SelectSingleNode("Type/text()", mgr).Value
+                                    typeCounterObj.Count = nodeVal.SelectSingleNode("Count/text()", mgr).Value
                                     .PrintCounterList.Add(typeCounterObj)
                                     counterLoop += 1
 
@@ -186,8 +180,8 @@ Namespace Utility
                                 counterLoop = 0
                                 For Each nodeVal As XmlNode In CounterNodeList
                                     typeCounterObj = New CTypeCounter
-                                    typeCounterObj.CounterType = Node.SelectNodes("ScanFaxCounterList/Counter/Type/text()", mgr).Item(counterLoop).Value
-                                    typeCounterObj.Count = Node.SelectNodes("ScanFaxCounterList/Counter/Count/text()", mgr).Item(counterLoop).Value
+                                    typeCounterObj.CounterType = nodeVal.SelectSingleNode("Type/text()", mgr).Value
+                                    typeCounterObj.Count = nodeVal.SelectSingleNode("Count/text()", mgr).Value
                                     .ScanFaxCounterList.Add(typeCounterObj)
                                     counterLoop += 1
 

@@ -67,11 +67,9 @@ Namespace Utility
                 Dim counter2 As Integer = 0
                 xmlTrackList = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter")
                 For Each xmlTrack As XmlNode In xmlTrackList
-                    ' The n-th TrackID text in the whole document is taken as this track's ID.
-                    ' This holds only while every TrackCounter has exactly one non-empty TrackID.
-                    ' If one is missing, Item returns Nothing, the call throws and the catch
-                    ' returns 0.
-                    strId = xmlTrack.SelectNodes("//TrackCounter/TrackID/text()", nsmgr).Item(counter2).Value
+                    ' The path is relative, so xmlTrack reads only its own TrackID. A TrackCounter
+                    ' without TrackID text gives "" and is skipped.
+                    strId = If(xmlTrack.SelectSingleNode("TrackID/text()", nsmgr) Is Nothing, "", xmlTrack.SelectSingleNode("TrackID/text()", nsmgr).Value)
                     bFind = False
                     ' htTrackList maps a TrackID to its index in trackLst. IDs not in the table
                     ' are skipped but still advance counter2, which keeps the positional lookups

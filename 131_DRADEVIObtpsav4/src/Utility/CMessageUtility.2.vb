@@ -256,10 +256,9 @@ Namespace Utility
                 i = 0
                 xTrackNodeList = response.SelectNodes("//TrackCounterList/TrackCounter")
                 For Each xNodeTrack In xTrackNodeList
-                    ' The same pairing applies here: the absolute path returns every TrackID in
-                    ' the document, and Item(i) picks the one for the current TrackCounter. Each
-                    ' TrackCounter therefore needs exactly one TrackID.
-                    strTrackID = xNodeTrack.SelectNodes("//TrackCounter/TrackID/text()", nsReq).Item(i).Value
+                    ' The path is relative, so xNodeTrack reads only its own TrackID. A TrackCounter
+                    ' without TrackID text gives "" and is skipped.
+                    strTrackID = If(xNodeTrack.SelectSingleNode("TrackID/text()", nsReq) Is Nothing, "", xNodeTrack.SelectSingleNode("TrackID/text()", nsReq).Value)
                     isFound = False
                     isFound = htTrackList.Contains(strTrackID)
 

@@ -210,9 +210,9 @@ Partial Public Class CMessageUtility
             Dim count As Integer = 0
             NodeList = doc.SelectNodes("//TrackCounterList/TrackCounter")
             For Each xn As XmlNode In NodeList
-                ' "//" makes this a document-wide search. Item(count) pairs the count-th TrackID
-                ' with the count-th TrackCounter.
-                Dim TrackKey As String = xn.SelectNodes("//TrackCounter/TrackID/text()", nsmgr).Item(count).Value
+                ' The path is relative, so xn reads only its own TrackID. A TrackCounter
+                ' without TrackID text gives "" and is skipped.
+                Dim TrackKey As String = If(xn.SelectSingleNode("TrackID/text()", nsmgr) Is Nothing, "", xn.SelectSingleNode("TrackID/text()", nsmgr).Value)
                 If htTrackList.Contains(TrackKey) = True Then
                     Dim trackIndex As Integer = CInt(htTrackList(TrackKey))
                     Dim TrackCounter As Device.UserAuth.Parameter.CTrackCounter = trackLst.Item(trackIndex).TrackCounter

@@ -46,11 +46,9 @@ Namespace Utility
                 Dim nodes As System.Xml.XmlNodeList = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter")
                 For Each trackXml As System.Xml.XmlNode In nodes
 
-                    ' The TrackID comes from a document-wide node list by position, not from
-                    ' trackXml itself. The n-th TrackID pairs with the n-th TrackCounter only
-                    ' while every TrackCounter has exactly one TrackID. If there are fewer
-                    ' TrackIDs, Item returns Nothing, Value throws and the whole call returns 0.
-                    Dim TrackID As String = trackXml.SelectNodes("//TrackCounter/TrackID/text()", namespaceManager).Item(intTrackListIndex).Value
+                    ' The path is relative, so trackXml reads only its own TrackID. A TrackCounter
+                    ' without TrackID text gives "" and is skipped.
+                    Dim TrackID As String = If(trackXml.SelectSingleNode("TrackID/text()", namespaceManager) Is Nothing, "", trackXml.SelectSingleNode("TrackID/text()", namespaceManager).Value)
                     Dim bolExist As Boolean = False
 
                     ' TrackIDs not in htTrackList are skipped, but intTrackListIndex still
@@ -69,22 +67,17 @@ Namespace Utility
                         Dim typeCounterInfo As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CTypeCounter
 
                         ''1)TotalCounterListノードを取得します。
-                        node = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterList")
-                        ' The presence test is document-wide, so the list is rebuilt for every
-                        ' matched track as soon as any TrackCounter has it. When no TrackCounter
-                        ' has it, the existing list on the object is left as it was.
+                        node = trackXml.SelectSingleNode("TotalCounterList")
+                        ' The presence test looks only inside trackXml. When this TrackCounter does not
+                        ' have the list, the existing list on the object is left as it was.
                         If node IsNot Nothing Then
 
                             '総合
                             wkCounter.TotalCounterList = Nothing
                             wkCounter.TotalCounterList = New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CTypeCounterCollection()
 
-                            ' The n-th TotalCounterList in the document is taken as belonging to
-                            ' the n-th TrackCounter, which holds only while every TrackCounter
-                            ' carries this list. With two counters where the first lacks it, the
-                            ' second counter's list lands at index 0 and index 1 is Nothing, so
-                            ' the For Each throws and the call returns 0.
-                            Dim syaTrackCounterNode As System.Xml.XmlNode = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/TotalCounterList").Item(intTrackListIndex)
+                            ' The TotalCounterList is taken from this TrackCounter.
+                            Dim syaTrackCounterNode As System.Xml.XmlNode = trackXml.SelectSingleNode("TotalCounterList")
 
                             syaIndex = 0
                             ' Children without a Type element are ignored. A child with Type but
@@ -107,14 +100,14 @@ Namespace Utility
                         End If
 
                         ''2)CopyCounterListノードを取得します。
-                        node = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/CopyCounterList")
+                        node = trackXml.SelectSingleNode("CopyCounterList")
                         If node IsNot Nothing Then
 
                             'コピー
                             wkCounter.CopyCounterList = Nothing
                             wkCounter.CopyCounterList = New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CTypeCounterCollection()
 
-                            Dim syaTrackCounterNode As System.Xml.XmlNode = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/CopyCounterList").Item(intTrackListIndex)
+                            Dim syaTrackCounterNode As System.Xml.XmlNode = trackXml.SelectSingleNode("CopyCounterList")
 
                             syaIndex = 0
                             For Each syaTrackCounterXml As System.Xml.XmlNode In syaTrackCounterNode
@@ -135,14 +128,14 @@ Namespace Utility
                         End If
 
                         ''3)PrintCounterListノードを取得します。
-                        node = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/PrintCounterList")
+                        node = trackXml.SelectSingleNode("PrintCounterList")
                         If node IsNot Nothing Then
 
                             'プリント
                             wkCounter.PrintCounterList = Nothing
                             wkCounter.PrintCounterList = New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CTypeCounterCollection()
 
-                            Dim syaTrackCounterNode As System.Xml.XmlNode = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/PrintCounterList").Item(intTrackListIndex)
+                            Dim syaTrackCounterNode As System.Xml.XmlNode = trackXml.SelectSingleNode("PrintCounterList")
 
                             syaIndex = 0
                             For Each syaTrackCounterXml As System.Xml.XmlNode In syaTrackCounterNode
@@ -163,14 +156,14 @@ Namespace Utility
                         End If
 
                         ''4)ScanFaxCounterListノードを取得します。
-                        node = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/ScanFaxCounterList")
+                        node = trackXml.SelectSingleNode("ScanFaxCounterList")
                         If node IsNot Nothing Then
 
                             'スキャン・FAX
                             wkCounter.ScanFaxCounterList = Nothing
                             wkCounter.ScanFaxCounterList = New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CTypeCounterCollection()
 
-                            Dim syaTrackCounterNode As System.Xml.XmlNode = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/ScanFaxCounterList").Item(intTrackListIndex)
+                            Dim syaTrackCounterNode As System.Xml.XmlNode = trackXml.SelectSingleNode("ScanFaxCounterList")
 
                             syaIndex = 0
                             For Each syaTrackCounterXml As System.Xml.XmlNode In syaTrackCounterNode

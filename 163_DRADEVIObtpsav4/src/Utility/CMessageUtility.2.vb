@@ -205,9 +205,9 @@ Partial Public Class CMessageUtility
             Dim cntTmp As Integer = 0
             NodeList = Doc.SelectNodes("//TrackCounterList/TrackCounter")
             For Each Subnd As XmlNode In NodeList
-                ' As with AuthNo, the search is document-wide and relies on one TrackID per
-                ' TrackCounter in document order.
-                Dim strKey As String = Subnd.SelectNodes("//TrackCounter/TrackID/text()", NsManager).Item(cntTmp).Value
+                ' The path is relative, so Subnd reads only its own TrackID. A TrackCounter
+                ' without TrackID text gives "" and is skipped.
+                Dim strKey As String = If(Subnd.SelectSingleNode("TrackID/text()", NsManager) Is Nothing, "", Subnd.SelectSingleNode("TrackID/text()", NsManager).Value)
                 If htTrackList.Contains(strKey) Then
                     Dim nClock As Integer = CType(htTrackList.Item(strKey), Integer)
 

@@ -77,11 +77,9 @@ Namespace Utility
                 xnlColumnList1 = xdoc.SelectNodes("//TrackCounterList/TrackCounter")
                 For Each xnl_Elem In xnlColumnList1
                     xndSub01 = xnl_Elem
-                    ' The i-th TrackID text node in the whole document is paired with the i-th
-                    ' TrackCounter element. Every TrackCounter therefore needs exactly one TrackID
-                    ' with text, or later entries read a neighbour's ID. If a TrackID is missing,
-                    ' Item returns Nothing and the call falls into the Catch.
-                    strTrackID = xndSub01.SelectNodes("//TrackCounter/TrackID/text()", xnsManager).Item(i).Value
+                    ' The path is relative, so xndSub01 reads only its own TrackID. A TrackCounter
+                    ' without TrackID text gives "" and is skipped.
+                    strTrackID = If(xndSub01.SelectSingleNode("TrackID/text()", xnsManager) Is Nothing, "", xndSub01.SelectSingleNode("TrackID/text()", xnsManager).Value)
                     flagTrackID = False
                     ' After Exit For, iRow keeps the index of the matching entry. When nothing
                     ' matches, flagTrackID stays False and this message entry is skipped. An empty
@@ -108,12 +106,10 @@ Namespace Utility
                             For Each xnl_Elem2 In xnlColumnList2
                                 xndSub02 = xnl_Elem2
                                 counter = New WELTAREL_Core.Device.UserAuth.Parameter.CTypeCounter
-                                ' Type and Count text nodes are paired by the position iCol. Each
-                                ' Counter must carry both with text, or the pairing shifts. If a
-                                ' node runs out, Item returns Nothing and the call ends in the
-                                ' Catch.
-                                counter.CounterType = xndSub01.SelectNodes("TotalCounterList/Counter/Type/text()", xnsManager).Item(iCol).Value
-                                counter.Count = xndSub01.SelectNodes("TotalCounterList/Counter/Count/text()", xnsManager).Item(iCol).Value
+                                ' Type and Count are read from this Counter. A Counter without either text
+                                ' ends the call in the Catch.
+                                counter.CounterType = xndSub02.SelectSingleNode("Type/text()", xnsManager).Value
+                                counter.Count = xndSub02.SelectSingleNode("Count/text()", xnsManager).Value
 
                                 trackCounter.TotalCounterList.Add(counter)
                                 iCol = iCol + 1
@@ -130,8 +126,8 @@ Namespace Utility
                             For Each xnl_Elem2 In xnlColumnList2
                                 xndSub03 = xnl_Elem2
                                 counter = New WELTAREL_Core.Device.UserAuth.Parameter.CTypeCounter
-                                counter.CounterType = xndSub01.SelectNodes("CopyCounterList/Counter/Type/text()", xnsManager).Item(iCol).Value
-                                counter.Count = xndSub01.SelectNodes("CopyCounterList/Counter/Count/text()", xnsManager).Item(iCol).Value
+                                counter.CounterType = xndSub03.SelectSingleNode("Type/text()", xnsManager).Value
+                                counter.Count = xndSub03.SelectSingleNode("Count/text()", xnsManager).Value
 
                                 trackCounter.CopyCounterList.Add(counter)
                                 iCol = iCol + 1
@@ -149,8 +145,8 @@ Namespace Utility
                             For Each xnl_Elem2 In xnlColumnList2
                                 xndSub04 = xnl_Elem2
                                 counter = New WELTAREL_Core.Device.UserAuth.Parameter.CTypeCounter
-                                counter.CounterType = xndSub01.SelectNodes("PrintCounterList/Counter/Type/text()", xnsManager).Item(iCol).Value
-                                counter.Count = xndSub01.SelectNodes("PrintCounterList/Counter/Count/text()", xnsManager).Item(iCol).Value
+                                counter.CounterType = xndSub04.SelectSingleNode("Type/text()", xnsManager).Value
+                                counter.Count = xndSub04.SelectSingleNode("Count/text()", xnsManager).Value
 
                                 trackCounter.PrintCounterList.Add(counter)
                                 iCol = iCol + 1
@@ -168,8 +164,8 @@ Namespace Utility
                             For Each xnl_Elem2 In xnlColumnList2
                                 xndSub05 = xnl_Elem2
                                 counter = New WELTAREL_Core.Device.UserAuth.Parameter.CTypeCounter
-                                counter.CounterType = xndSub01.SelectNodes("ScanFaxCounterList/Counter/Type/text()", xnsManager).Item(iCol).Value
-                                counter.Count = xndSub01.SelectNodes("ScanFaxCounterList/Counter/Count/text()", xnsManager).Item(iCol).Value
+                                counter.CounterType = xndSub05.SelectSingleNode("Type/text()", xnsManager).Value
+                                counter.Count = xndSub05.SelectSingleNode("Count/text()", xnsManager).Value
 
                                 trackCounter.ScanFaxCounterList.Add(counter)
                                 iCol = iCol + 1

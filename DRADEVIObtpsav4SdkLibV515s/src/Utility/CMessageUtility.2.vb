@@ -54,10 +54,9 @@ Namespace Utility
                 Dim i As Integer = 0
                 Dim trackListNode As XmlNodeList = doc.SelectNodes("//TrackCounterList/TrackCounter")
                 For Each nodeTrack As XmlNode In trackListNode
-                    ' The XPath starts with "//", so it searches the whole document rather than
-                    ' this TrackCounter. Item(i) picks the i-th TrackID in document order, which
-                    ' matches nodeTrack only when every TrackCounter has exactly one TrackID.
-                    tmpStr = nodeTrack.SelectNodes("//TrackCounter/TrackID/text()", nsmgr).Item(i).Value
+                    ' The path is relative, so nodeTrack reads only its own TrackID. A TrackCounter
+                    ' without TrackID text gives "" and is skipped.
+                    tmpStr = If(nodeTrack.SelectSingleNode("TrackID/text()", nsmgr) Is Nothing, "", nodeTrack.SelectSingleNode("TrackID/text()", nsmgr).Value)
                     bl = False
                     ' htTrackList maps TrackID text to an index into trackLst. IDs that are not in
                     ' the table are skipped and leave trackLst untouched.
@@ -70,21 +69,18 @@ Namespace Utility
 
                         '设置TotalCounterList
                         Dim tool_counter As CTypeCounter
-                        ' This test passes if any TrackCounter in the reply has a
-                        ' TotalCounterList. Once it passes, the account's list is replaced even
-                        ' when the entry at index i comes from another account.
-                        node = doc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterList")
+                        ' This test looks only inside nodeTrack, so a list is replaced only when this
+                        ' TrackCounter carries it.
+                        node = nodeTrack.SelectSingleNode("TotalCounterList")
                         If node IsNot Nothing Then
                             ' For a matched account, each list that the reply carries is rebuilt
                             ' from scratch. Lists absent from the reply keep their previous
                             ' contents.
                             trackCounter.TotalCounterList = Nothing
                             trackCounter.TotalCounterList = New CTypeCounterCollection
-                            ' This is the i-th TotalCounterList in the whole document, not
-                            ' necessarily the one inside nodeTrack. They line up only when every
-                            ' TrackCounter carries this list. The Copy, Print and ScanFax blocks
-                            ' below follow the same rule.
-                            Dim totalCounterList As XmlNode = doc.SelectNodes("//TrackCounterList/TrackCounter/TotalCounterList").Item(i)
+                            ' This is nodeTrack's own TotalCounterList. The Copy, Print and ScanFax
+                            ' blocks below follow the same rule.
+                            Dim totalCounterList As XmlNode = nodeTrack.SelectSingleNode("TotalCounterList")
                             Dim j As Integer = 0
                             For Each typeCounter As XmlNode In totalCounterList
                                 If typeCounter.SelectSingleNode("Type") Is Nothing Then
@@ -102,11 +98,11 @@ Namespace Utility
                         End If
 
                         '设置CopyCounterList
-                        node = doc.SelectSingleNode("//TrackCounterList/TrackCounter/CopyCounterList")
+                        node = nodeTrack.SelectSingleNode("CopyCounterList")
                         If node IsNot Nothing Then
                             trackCounter.CopyCounterList = Nothing
                             trackCounter.CopyCounterList = New CTypeCounterCollection
-                            Dim copyCounterList As XmlNode = doc.SelectNodes("//TrackCounterList/TrackCounter/CopyCounterList").Item(i)
+                            Dim copyCounterList As XmlNode = nodeTrack.SelectSingleNode("CopyCounterList")
                             Dim j As Integer = 0
                             For Each typeCounter As XmlNode In copyCounterList
                                 If typeCounter.SelectSingleNode("Type") Is Nothing Then
@@ -121,11 +117,11 @@ Namespace Utility
                         End If
 
                         '设置PrintCounterList
-                        node = doc.SelectSingleNode("//TrackCounterList/TrackCounter/PrintCounterList")
+                        node = nodeTrack.SelectSingleNode("PrintCounterList")
                         If node IsNot Nothing Then
                             trackCounter.PrintCounterList = Nothing
                             trackCounter.PrintCounterList = New CTypeCounterCollection
-                            Dim printCounterList As XmlNode = doc.SelectNodes("//TrackCounterList/TrackCounter/PrintCounterList").Item(i)
+                            Dim printCounterList As XmlNode = nodeTrack.SelectSingleNode("PrintCounterList")
                             Dim j As Integer = 0
                             For Each typeCounter As XmlNode In printCounterList
                                 If typeCounter.SelectSingleNode("Type") Is Nothing Then
@@ -140,11 +136,11 @@ Namespace Utility
                         End If
 
                         '设置ScanFaxCounterList
-                        node = doc.SelectSingleNode("//TrackCounterList/TrackCounter/ScanFaxCounterList")
+                        node = nodeTrack.SelectSingleNode("ScanFaxCounterList")
                         If node IsNot Nothing Then
                             trackCounter.ScanFaxCounterList = Nothing
                             trackCounter.ScanFaxCounterList = New CTypeCounterCollection
-                            Dim scanFaxCounterList As XmlNode = doc.SelectNodes("//TrackCounterList/TrackCounter/ScanFaxCounterList").Item(i)
+                            Dim scanFaxCounterList As XmlNode = nodeTrack.SelectSingleNode("ScanFaxCounterList")
                             Dim j As Integer = 0
                             For Each typeCounter As XmlNode In scanFaxCounterList
                                 If typeCounter.SelectSingleNode("Type") Is Nothing Then

@@ -68,7 +68,7 @@ Namespace Utility
 
 
                     '' TrackID
-                    strTrackID = xmlElementMode.SelectNodes("//TrackCounter/TrackID/text()", nsmgr).Item(i).Value
+                    strTrackID = If(xmlElementMode.SelectSingleNode("TrackID/text()", nsmgr) Is Nothing, "", xmlElementMode.SelectSingleNode("TrackID/text()", nsmgr).Value)
 
                     bolIsContain = False
 
@@ -84,10 +84,9 @@ Namespace Utility
 
                         Dim trackCounter As DataObjectV62.Device.UserAuth.Parameter.CTrackCounter = trackLst(intTrackArrayIndex).TrackCounter
 
-                        ' This tests whether any TrackCounter in the message has a
-                        ' TotalCounterList, not only the current one. When none does, the track's
-                        ' existing list is left as it was.
-                        trackCommonCounterNse = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterList")
+                        ' This tests whether the current TrackCounter has a TotalCounterList. When it
+                        ' does not, the track's existing list is left as it was.
+                        trackCommonCounterNse = xmlElementMode.SelectSingleNode("TotalCounterList")
 
                         If trackCommonCounterNse IsNot Nothing Then
 
@@ -99,15 +98,13 @@ Namespace Utility
 
                             Dim typecounterNes As XmlNode
 
-                            FunctionCounterNses = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/TotalCounterList")
+                            FunctionCounterNses = xmlElementMode.SelectNodes("TotalCounterList")
 
                             ' Type / Count
                             j = 0
-                            ' Item(i) takes the i-th TotalCounterList in the document, so it
-                            ' belongs to the current TrackCounter only while every TrackCounter
-                            ' carries exactly one such list. Iterating the node walks its child
-                            ' nodes, one per Type/Count entry.
-                            For Each typecounterNes In FunctionCounterNses.Item(i)
+                            ' Item(0) is the current TrackCounter's own list. Iterating the node walks
+                            ' its child nodes, one per Type/Count entry.
+                            For Each typecounterNes In FunctionCounterNses.Item(0)
 
                                 ' Child nodes without a Type element are skipped. A Type without a
                                 ' Count throws, which ends the whole method with 0 and leaves the
@@ -130,7 +127,7 @@ Namespace Utility
                         End If
 
 
-                        trackCommonCounterNse = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/CopyCounterList")
+                        trackCommonCounterNse = xmlElementMode.SelectSingleNode("CopyCounterList")
 
                         If trackCommonCounterNse IsNot Nothing Then
 
@@ -140,11 +137,11 @@ Namespace Utility
 
                             Dim typecounterNes As XmlNode
 
-                            FunctionCounterNses = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/CopyCounterList")
+                            FunctionCounterNses = xmlElementMode.SelectNodes("CopyCounterList")
 
                             ' Type / Count
                             j = 0
-                            For Each typecounterNes In FunctionCounterNses.Item(i)
+                            For Each typecounterNes In FunctionCounterNses.Item(0)
 
                                 If typecounterNes.SelectSingleNode("Type") Is Nothing Then
 
@@ -163,7 +160,7 @@ Namespace Utility
 
                         End If
 
-                        trackCommonCounterNse = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/PrintCounterList")
+                        trackCommonCounterNse = xmlElementMode.SelectSingleNode("PrintCounterList")
 
                         If trackCommonCounterNse IsNot Nothing Then
 
@@ -173,11 +170,11 @@ Namespace Utility
 
                             Dim typecounterNes As XmlNode
 
-                            FunctionCounterNses = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/PrintCounterList")
+                            FunctionCounterNses = xmlElementMode.SelectNodes("PrintCounterList")
 
                             ' Type / Count
                             j = 0
-                            For Each typecounterNes In FunctionCounterNses.Item(i)
+                            For Each typecounterNes In FunctionCounterNses.Item(0)
 
                                 If typecounterNes.SelectSingleNode("Type") Is Nothing Then
 
@@ -197,7 +194,7 @@ Namespace Utility
                         End If
 
 
-                        trackCommonCounterNse = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/ScanFaxCounterList")
+                        trackCommonCounterNse = xmlElementMode.SelectSingleNode("ScanFaxCounterList")
 
                         If trackCommonCounterNse IsNot Nothing Then
 
@@ -207,11 +204,11 @@ Namespace Utility
 
                             Dim typecounterNes As XmlNode
 
-                            FunctionCounterNses = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/ScanFaxCounterList")
+                            FunctionCounterNses = xmlElementMode.SelectNodes("ScanFaxCounterList")
 
                             ' Type / Count
                             j = 0
-                            For Each typecounterNes In FunctionCounterNses.Item(i)
+                            For Each typecounterNes In FunctionCounterNses.Item(0)
 
                                 If typecounterNes.SelectSingleNode("Type") Is Nothing Then
 
@@ -230,30 +227,27 @@ Namespace Utility
 
                         End If
 
-                        trackCommonCounterNse = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/Nin1TotalRate")
+                        trackCommonCounterNse = xmlElementMode.SelectSingleNode("TotalCounterData/Nin1TotalRate")
 
                         If trackCommonCounterNse IsNot Nothing Then
 
-                            ' Because the path starts with //, this lookup ignores
-                            ' trackCommonCounterNse and returns the first Nin1TotalRate in the
-                            ' whole message, so every matched track receives that same value.
-                            trackCounter.TotalCounterData.Nin1TotalRate = trackCommonCounterNse.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/Nin1TotalRate").InnerText
+                            ' The value is read from the current TrackCounter.
+                            trackCounter.TotalCounterData.Nin1TotalRate = trackCommonCounterNse.InnerText
 
                         End If
 
-                        trackCommonCounterNse = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/DuplexTotalRate")
+                        trackCommonCounterNse = xmlElementMode.SelectSingleNode("TotalCounterData/DuplexTotalRate")
 
                         If trackCommonCounterNse IsNot Nothing Then
 
-                            ' Same whole-message rule as Nin1TotalRate: the first DuplexTotalRate
-                            ' in the message is used for every matched track.
-                            trackCounter.TotalCounterData.DuplexTotalRate = trackCommonCounterNse.SelectSingleNode("//TrackCounterList/TrackCounter/TotalCounterData/DuplexTotalRate").InnerText
+                            ' Read from the current TrackCounter, as Nin1TotalRate is.
+                            trackCounter.TotalCounterData.DuplexTotalRate = trackCommonCounterNse.InnerText
 
                         End If
 
 
 
-                        trackCommonCounterNse = xmlDoc.SelectSingleNode("//TrackCounterList/TrackCounter/OtherTrackCounterList")
+                        trackCommonCounterNse = xmlElementMode.SelectSingleNode("OtherTrackCounterList")
 
                         If trackCommonCounterNse IsNot Nothing Then
 
@@ -263,11 +257,11 @@ Namespace Utility
 
                             Dim typecounterNes As XmlNode
 
-                            FunctionCounterNses = xmlDoc.SelectNodes("//TrackCounterList/TrackCounter/OtherTrackCounterList")
+                            FunctionCounterNses = xmlElementMode.SelectNodes("OtherTrackCounterList")
 
                             ' Type / Count
                             j = 0
-                            For Each typecounterNes In FunctionCounterNses.Item(i)
+                            For Each typecounterNes In FunctionCounterNses.Item(0)
 
                                 If typecounterNes.SelectSingleNode("Type") Is Nothing Then
 
@@ -289,8 +283,7 @@ Namespace Utility
 
                     End If
 
-                    ' Advancing outside the If keeps i equal to the position of the current
-                    ' TrackCounter, which every Item(i) lookup in this loop depends on.
+                    ' i counts the TrackCounter elements read.
                     i = i + 1
 
                 Next

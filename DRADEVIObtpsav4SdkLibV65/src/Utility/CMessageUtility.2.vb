@@ -47,12 +47,10 @@ Namespace Utility
 				For Each xtrackCounter As System.Xml.XmlNode In xnoteList
 
 					' TrackCounter
-					xPath = "//TrackCounter/TrackID/text()"
-					' The path starts with //, so it is evaluated from the document root, not from
-					' xtrackCounter. It returns every TrackID in the message, and Item(index)
-					' picks the one at the current TrackCounter's position. The two line up only
-					' while each TrackCounter carries exactly one TrackID.
-					currentTrack = xtrackCounter.SelectNodes(xPath, nsmgr).Item(index).Value
+					xPath = "TrackID/text()"
+					' The path is relative, so xtrackCounter reads only its own TrackID. A TrackCounter
+					' without TrackID text gives "" and is skipped.
+					currentTrack = If(xtrackCounter.SelectSingleNode(xPath, nsmgr) Is Nothing, "", xtrackCounter.SelectSingleNode(xPath, nsmgr).Value)
 
 					btrack = False
 					' htTrackList maps a TrackID to its position in trackLst. TrackIDs not in it
