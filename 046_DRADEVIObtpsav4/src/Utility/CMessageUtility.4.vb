@@ -68,11 +68,9 @@ Partial Public Class CMessageUtility
                     .DNSServerList = New DataObjectV69.Device.AdminSetting.Network.Parameter.CDNSServerList
                     For Each xmlNode In xmlNodeList
                         dsi = New DataObjectV69.Device.AdminSetting.Network.Parameter.CDnsServer
-                        ' The path starts with "//", so it searches the whole document, not just
-                        ' this Server. Item(intDnsi) takes the match at the counter's position, so
-                        ' these two lookups depend on the loop count rather than on xmlNode.
-                        dsi.Index = isNullStr(xmlNode.SelectNodes("//Server/Index/text()", nsmgr).Item(intDnsi))
-                        dsi.IpAddress = isNullStr(xmlNode.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(intDnsi))
+                        ' The paths are relative, so they read only the children of this Server.
+                        dsi.Index = isNullStr(xmlNode.SelectSingleNode("Index/text()", nsmgr))
+                        dsi.IpAddress = isNullStr(xmlNode.SelectSingleNode("IpAddress/text()", nsmgr))
                         ' Priority is optional; when this Server has no Priority text the
                         ' property keeps its default.
                         If xmlNode.SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing Then
@@ -364,8 +362,8 @@ Partial Public Class CMessageUtility
                     .WinsServerList = New DataObjectV69.Device.AdminSetting.Network.Parameter.CWinsServerList
                     For Each xmlNode In xmlNodeList
                         wsi = New DataObjectV69.Device.AdminSetting.Network.Parameter.CWinsServer
-                        wsi.Index = isNullStr(xmlNode.SelectNodes("//Server/Index/text()", nsmgr).Item(intWsi))
-                        wsi.IpAddress = isNullStr(xmlNode.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(intWsi))
+                        wsi.Index = isNullStr(xmlNode.SelectSingleNode("Index/text()", nsmgr))
+                        wsi.IpAddress = isNullStr(xmlNode.SelectSingleNode("IpAddress/text()", nsmgr))
 
                         If xmlNode.SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing Then
                             wsi.Priority = isNullStr(xmlNode.SelectSingleNode("Priority/text()", nsmgr))

@@ -88,8 +88,8 @@ Namespace Utility
           Wins.WinsServerList = New Parameter.CWinsServerList
           For Each node As XmlNode In NodeWinsServerList
             WinsServer = New Parameter.CWinsServer
-            WinsServer.Index = isNullStr(node.SelectNodes("//Server/Index/text()", nsmgr).Item(I))
-            WinsServer.IpAddress = isNullStr(node.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(I))
+            WinsServer.Index = isNullStr(node.SelectSingleNode("Index/text()", nsmgr))
+            WinsServer.IpAddress = isNullStr(node.SelectSingleNode("IpAddress/text()", nsmgr))
             ' Priority is optional; when a Server has none, the value set by the CWinsServer
             ' constructor stays.
             If node.SelectSingleNode("Priority/text()", nsmgr) Is Nothing = False Then

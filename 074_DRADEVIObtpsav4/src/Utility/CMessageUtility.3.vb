@@ -442,13 +442,9 @@ Partial Public Class CMessageUtility
 
                     For Each Item As XmlNode In serverList
                         serveritem = New DRADEVIO.bt.psa.v4.DataObjectV55.Device.AdminSetting.Network.Parameter.CDnsServer
-                        ' A path starting with // searches the whole document even when called on
-                        ' Item. Each call returns every Server/Index text node in the message, and
-                        ' Item(index) picks the index-th one. The entry therefore takes the value
-                        ' at position index in document order, not necessarily the one under Item
-                        ' itself.
-                        serveritem.Index = isNullStr(Item.SelectNodes("//Server/Index/text()", namespaceMngr).Item(index))
-                        serveritem.IpAddress = isNullStr(Item.SelectNodes("//Server/IpAddress/text()", namespaceMngr).Item(index))
+                        ' The paths are relative, so they read only the children of this Server.
+                        serveritem.Index = isNullStr(Item.SelectSingleNode("Index/text()", namespaceMngr))
+                        serveritem.IpAddress = isNullStr(Item.SelectSingleNode("IpAddress/text()", namespaceMngr))
 
                         ' Priority is set only when a matching text node exists, otherwise the new
                         ' CDnsServer keeps its initial value.

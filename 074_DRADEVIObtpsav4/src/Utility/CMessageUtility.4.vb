@@ -252,11 +252,9 @@ Partial Public Class CMessageUtility
                     For Each serverNode In nodes
 
                         oWins = New Device.AdminSetting.Network.Parameter.CWinsServer
-                        ' The "//Server/..." paths search the whole reply, not just serverNode, so
-                        ' Item(cnt) picks the value of the cnt-th Server in document order. For
-                        ' the third Server, cnt is 2 and Item(2) is used.
-                        oWins.Index = isNullStr(serverNode.SelectNodes("//Server/Index/text()", ns).Item(cnt))
-                        oWins.IpAddress = isNullStr(serverNode.SelectNodes("//Server/IpAddress/text()", ns).Item(cnt))
+                        ' The paths are relative, so they read only the children of this Server.
+                        oWins.Index = isNullStr(serverNode.SelectSingleNode("Index/text()", ns))
+                        oWins.IpAddress = isNullStr(serverNode.SelectSingleNode("IpAddress/text()", ns))
                         ' Priority is optional. Without it, the new server keeps the Priority it
                         ' was created with.
                         If Not serverNode.SelectSingleNode("Priority/text()", ns) Is Nothing Then

@@ -571,14 +571,9 @@ Namespace Utility
 
                             DNSServer = New DRADEVIO.bt.psa.v4.DataObjectV64s.Device.AdminSetting.Network.Parameter.CDnsServer
 
-                            ' Because the path starts with //, it is evaluated from the document
-                            ' root rather than from Node, and it returns the Index text of every
-                            ' Server element in the document. Item(Index) then picks the one for
-                            ' the Index-th Server. This requires every Server to carry exactly one
-                            ' Index and one IpAddress, in document order. For example, with three
-                            ' Server nodes the passes read items 0, 1 and 2.
-                            DNSServer.Index = isNullStr(Node.SelectNodes("//Server/Index/text()", oNsmgr).Item(Index))
-                            DNSServer.IpAddress = isNullStr(Node.SelectNodes("//Server/IpAddress/text()", oNsmgr).Item(Index))
+                            ' The paths are relative, so they read only the children of this Server.
+                            DNSServer.Index = isNullStr(Node.SelectSingleNode("Index/text()", oNsmgr))
+                            DNSServer.IpAddress = isNullStr(Node.SelectSingleNode("IpAddress/text()", oNsmgr))
                             ' Priority is optional. When this Server has no Priority text, the server keeps the
                             ' Priority of a new CDnsServer.
                             If Not Node.SelectSingleNode("Priority/text()", oNsmgr) Is Nothing Then

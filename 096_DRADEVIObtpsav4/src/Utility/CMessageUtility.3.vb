@@ -577,13 +577,9 @@ Namespace Utility
                         .DNSServerList = New CDNSServerList
                         For Each xNodeIpv4 In nodeListIpv4
                             dns = New CDnsServer
-                            ' The path starts with //, so it searches the whole document rather
-                            ' than below xNodeIpv4, and Item(i) picks the i-th Index text node in
-                            ' document order. XmlNodeList.Item gives Nothing once i is past the
-                            ' last match. With three Server elements, this loop reads positions 0,
-                            ' 1 and 2.
-                            dns.Index = isNullStr(xNodeIpv4.SelectNodes("//Server/Index/text()", nsmgr).Item(i))
-                            dns.IpAddress = isNullStr(xNodeIpv4.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(i))
+                            ' The paths are relative, so they read only the children of this Server.
+                            dns.Index = isNullStr(xNodeIpv4.SelectSingleNode("Index/text()", nsmgr))
+                            dns.IpAddress = isNullStr(xNodeIpv4.SelectSingleNode("IpAddress/text()", nsmgr))
                             ' When this Server has no Priority text, Priority keeps the value a new CDnsServer
                             ' starts with.
                             If Not xNodeIpv4.SelectSingleNode("Priority/text()", nsmgr) Is Nothing Then

@@ -271,9 +271,9 @@ Namespace Utility
                             winsServer = New CWinsServer()
 
                             'Index
-                            winsServer.Index = isNullStr(serverNode.SelectNodes("//Server/Index/text()", nsmgr).Item(j))
+                            winsServer.Index = isNullStr(serverNode.SelectSingleNode("Index/text()", nsmgr))
                             'IpAddress
-                            winsServer.IpAddress = isNullStr(serverNode.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(j))
+                            winsServer.IpAddress = isNullStr(serverNode.SelectSingleNode("IpAddress/text()", nsmgr))
                             'Priority
                             If (serverNode.SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing) Then
                                 winsServer.Priority = isNullStr(serverNode.SelectSingleNode("Priority/text()", nsmgr))

@@ -527,14 +527,9 @@ Namespace Utility
                         .DNSServerList = New DataObjectV322.Device.AdminSetting.Network.Parameter.CDNSServerList()
                         For Each xnSv As System.Xml.XmlNode In xnl
                             dnsServer = New DataObjectV322.Device.AdminSetting.Network.Parameter.CDnsServer()
-                            ' The path starts with //, so it is evaluated from the document root,
-                            ' not from xnSv. It returns the Index text of every Server in the
-                            ' reply, and Item(i) picks the one for this loop pass. That pairing
-                            ' holds only while every Server has Index and IpAddress text and no
-                            ' other Server element comes earlier in the document. Item returns
-                            ' Nothing once i is past the end of the list.
-                            dnsServer.Index = isNullStr(xnSv.SelectNodes("//Server/Index/text()", nsmgr).Item(i))
-                            dnsServer.IpAddress = isNullStr(xnSv.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(i))
+                            ' The paths are relative, so they read only the children of this Server.
+                            dnsServer.Index = isNullStr(xnSv.SelectSingleNode("Index/text()", nsmgr))
+                            dnsServer.IpAddress = isNullStr(xnSv.SelectSingleNode("IpAddress/text()", nsmgr))
                             ' Priority is optional. It is set only when this Server has Priority text;
                             ' otherwise the server keeps what its constructor set.
                             If xnSv.SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing Then
@@ -722,11 +717,9 @@ Namespace Utility
                         .WinsServerList = New DataObjectV322.Device.AdminSetting.Network.Parameter.CWinsServerList()
                         For Each xnSv As System.Xml.XmlNode In xnl
                             WinsServer = New DataObjectV322.Device.AdminSetting.Network.Parameter.CWinsServer()
-                            ' As in the DNS loop, //Server is evaluated from the document root.
-                            ' Item(i) pairs with this pass only if no Server element outside this
-                            ' list comes earlier in the document.
-                            WinsServer.Index = isNullStr(xnSv.SelectNodes("//Server/Index/text()", nsmgr).Item(i))
-                            WinsServer.IpAddress = isNullStr(xnSv.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(i))
+                            ' The paths are relative, so they read only the children of this Server.
+                            WinsServer.Index = isNullStr(xnSv.SelectSingleNode("Index/text()", nsmgr))
+                            WinsServer.IpAddress = isNullStr(xnSv.SelectSingleNode("IpAddress/text()", nsmgr))
                             If xnSv.SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing Then
                                 WinsServer.Priority = isNullStr(xnSv.SelectSingleNode("Priority/text()", nsmgr))
                             End If

@@ -343,12 +343,9 @@ Partial Public Class CMessageUtility
 
                     For Each node As XmlNode In seachNodes
                         element = New CDnsServer()
-                        ' "//Server/..." is evaluated from the document root even though it is
-                        ' called on node. Item(Cnt) therefore picks the Cnt-th matching text node
-                        ' in the whole document, and it returns Nothing once Cnt is past the last
-                        ' one.
-                        element.Index = isNullStr(node.SelectNodes("//Server/Index/text()", namespaceManager).Item(Cnt))
-                        element.IpAddress = isNullStr(node.SelectNodes("//Server/IpAddress/text()", namespaceManager).Item(Cnt))
+                        ' The paths are relative, so they read only the children of this Server.
+                        element.Index = isNullStr(node.SelectSingleNode("Index/text()", namespaceManager))
+                        element.IpAddress = isNullStr(node.SelectSingleNode("IpAddress/text()", namespaceManager))
                         ' Priority is set only when the text exists; otherwise the CDnsServer
                         ' default is kept.
                         If node.SelectSingleNode("Priority/text()", namespaceManager) IsNot Nothing Then

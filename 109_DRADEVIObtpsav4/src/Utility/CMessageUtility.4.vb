@@ -263,14 +263,9 @@ Namespace Utility
 
                         For Each xmlNode2 As XmlNode In xmlNodeList2
                             WinsServer = New CWinsServer
-                            ' Because "//Server/Index" is evaluated from the document root, it
-                            ' returns every Index in the reply, not just the one under xmlNode2.
-                            ' Item(nodecnt) picks the one at the same position as the current
-                            ' Server. With three servers, the second pass (nodecnt = 1) reads the
-                            ' second Index. Item returns Nothing when the position is past the end
-                            ' of the list.
-                            WinsServer.Index = isNullStr(xmlNode2.SelectNodes("//Server/Index/text()", xmlNsmng).Item(nodecnt))
-                            WinsServer.IpAddress = isNullStr(xmlNode2.SelectNodes("//Server/IpAddress/text()", xmlNsmng).Item(nodecnt))
+                            ' The paths are relative, so they read only the children of this Server.
+                            WinsServer.Index = isNullStr(xmlNode2.SelectSingleNode("Index/text()", xmlNsmng))
+                            WinsServer.IpAddress = isNullStr(xmlNode2.SelectSingleNode("IpAddress/text()", xmlNsmng))
                             ' Priority is optional. Without it, the new server keeps whatever
                             ' Priority a fresh CWinsServer starts with.
                             If xmlNode2.SelectSingleNode("Priority/text()", xmlNsmng) IsNot Nothing Then

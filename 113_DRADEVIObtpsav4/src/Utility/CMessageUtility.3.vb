@@ -679,8 +679,8 @@ Namespace Utility
               DNSServer = New Parameter.CDnsServer
 
               'Set the "CDnsServer" data
-              DNSServer.Index = isNullStr(node.SelectNodes("//Server/Index/text()", ns).Item(intCount))
-              DNSServer.IpAddress = isNullStr(node.SelectNodes("//Server/IpAddress/text()", ns).Item(intCount))
+              DNSServer.Index = isNullStr(node.SelectSingleNode("Index/text()", ns))
+              DNSServer.IpAddress = isNullStr(node.SelectSingleNode("IpAddress/text()", ns))
               ' A Server without Priority text keeps the value a new CDnsServer starts with.
               If node.SelectSingleNode("Priority/text()", ns) IsNot Nothing Then
                 DNSServer.Priority = isNullStr(node.SelectSingleNode("Priority/text()", ns))

@@ -87,13 +87,9 @@ Partial Public Class CMessageUtility
                     For Each elm As System.Xml.XmlNode In RetNodeList
                         DNSServerData = New DataObjectV611.Device.AdminSetting.Network.Parameter.CDnsServer
 
-                        ' The path starts at the document root, not at elm, so it returns the
-                        ' Index text of every Server in the reply, and Item(DNSNamelist) picks the
-                        ' one at this server's position. A Server with no Index text shifts every
-                        ' later position by one. Item returns Nothing when the position is past
-                        ' the end.
-                        DNSServerData.Index = isNullStr(elm.SelectNodes("//Server/Index/text()", nsmgr).Item(DNSNamelist))
-                        DNSServerData.IpAddress = isNullStr(elm.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(DNSNamelist))
+                        ' The paths are relative, so they read only the children of this Server.
+                        DNSServerData.Index = isNullStr(elm.SelectSingleNode("Index/text()", nsmgr))
+                        DNSServerData.IpAddress = isNullStr(elm.SelectSingleNode("IpAddress/text()", nsmgr))
                         ' Priority is optional. Without its text node in this Server, Priority keeps the default
                         ' of the new CDnsServer.
                         If elm.SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing Then
@@ -383,10 +379,9 @@ Partial Public Class CMessageUtility
                     For Each elm As System.Xml.XmlNode In RetNodeList
                         WinsServerData = New DataObjectV611.Device.AdminSetting.Network.Parameter.CWinsServer
 
-                        ' Same positional lookup as the DNS list: the path starts at the root, and
-                        ' Winsnamelist picks this server's entry.
-                        WinsServerData.Index = isNullStr(elm.SelectNodes("//Server/Index/text()", nsmgr).Item(Winsnamelist))
-                        WinsServerData.IpAddress = isNullStr(elm.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(Winsnamelist))
+                        ' The paths are relative, so they read only the children of this Server.
+                        WinsServerData.Index = isNullStr(elm.SelectSingleNode("Index/text()", nsmgr))
+                        WinsServerData.IpAddress = isNullStr(elm.SelectSingleNode("IpAddress/text()", nsmgr))
                         If elm.SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing Then
                             WinsServerData.Priority = isNullStr(elm.SelectSingleNode("Priority/text()", nsmgr))
                         End If

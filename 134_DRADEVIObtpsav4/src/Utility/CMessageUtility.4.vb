@@ -63,13 +63,9 @@ Namespace Utility
                         .DNSServerList = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.AdminSetting.Network.Parameter.CDNSServerList
                         For Each dXmlNode As XmlNode In dXmlNodeList
                             dns = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.AdminSetting.Network.Parameter.CDnsServer
-                            ' The path starts with "//", so it searches the whole document, not
-                            ' just under dXmlNode. col moves through those document-wide matches
-                            ' in step with the loop, so the n-th Server node takes the n-th Index and
-                            ' IpAddress text found anywhere in the message. Priority is read from this
-                            ' Server node and tested before use.
-                            dns.Index = isNullStr(dXmlNode.SelectNodes("//Server/Index/text()", tmp_nsmgr).Item(col))
-                            dns.IpAddress = isNullStr(dXmlNode.SelectNodes("//Server/IpAddress/text()", tmp_nsmgr).Item(col))
+                            ' The paths are relative, so they read only the children of this Server.
+                            dns.Index = isNullStr(dXmlNode.SelectSingleNode("Index/text()", tmp_nsmgr))
+                            dns.IpAddress = isNullStr(dXmlNode.SelectSingleNode("IpAddress/text()", tmp_nsmgr))
                             If Not dXmlNode.SelectSingleNode("Priority/text()", tmp_nsmgr) Is Nothing Then
                                 dns.Priority = isNullStr(dXmlNode.SelectSingleNode("Priority/text()", tmp_nsmgr))
                             End If
@@ -307,10 +303,9 @@ Namespace Utility
                         Dim dXmlNode As XmlNode
                         For Each dXmlNode In tmp_xmlNode_s
                             Dim wins As New DRADEVIO.bt.psa.v4.DataObjectV74.Device.AdminSetting.Network.Parameter.CWinsServer
-                            ' As in the DNS lists, col pairs each Server node with the col-th Index and
-                            ' IpAddress text in the whole document.
-                            wins.Index = isNullStr(dXmlNode.SelectNodes("//Server/Index/text()", nsmgr).Item(col))
-                            wins.IpAddress = isNullStr(dXmlNode.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(col))
+                            ' The paths are relative, so they read only the children of this Server.
+                            wins.Index = isNullStr(dXmlNode.SelectSingleNode("Index/text()", nsmgr))
+                            wins.IpAddress = isNullStr(dXmlNode.SelectSingleNode("IpAddress/text()", nsmgr))
                             If Not dXmlNode.SelectSingleNode("Priority/text()", nsmgr) Is Nothing Then
                                 wins.Priority = isNullStr(dXmlNode.SelectSingleNode("Priority/text()", nsmgr))
                             End If

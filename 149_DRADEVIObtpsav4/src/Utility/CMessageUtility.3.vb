@@ -410,11 +410,9 @@ Partial Public Class CMessageUtility
                 dns.DNSServerList = New CDNSServerList()
                 For Each server_elm As XmlNode In NodeList_servers
                     DNSServer = New CDnsServer
-                    ' The path starts with "//", so it searches the whole document rather than
-                    ' server_elm. Count picks the Count-th Index text among all Server elements,
-                    ' and Item returns Nothing when Count is past the end.
-                    DNSServer.Index = isNullStr(server_elm.SelectNodes("//Server/Index/text()", xmlNSMngr).Item(Count))
-                    DNSServer.IpAddress = isNullStr(server_elm.SelectNodes("//Server/IpAddress/text()", xmlNSMngr).Item(Count))
+                    ' The paths are relative, so they read only the children of this Server.
+                    DNSServer.Index = isNullStr(server_elm.SelectSingleNode("Index/text()", xmlNSMngr))
+                    DNSServer.IpAddress = isNullStr(server_elm.SelectSingleNode("IpAddress/text()", xmlNSMngr))
                     ' Priority is optional. It is set only when this Server has Priority text;
                     ' otherwise the new CDnsServer keeps its default.
                     If Not server_elm.SelectSingleNode("Priority/text()", xmlNSMngr) Is Nothing Then

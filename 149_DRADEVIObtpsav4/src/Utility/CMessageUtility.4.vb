@@ -277,12 +277,9 @@ Partial Public Class CMessageUtility
                     ' wins not 0ds,new val == null,bug no.3865
                     For Each xmlServerListNode In xmlServerListNodes
                         wins = New Parameter.CWinsServer
-                        ' Pairing is by position. The "//" path ignores the current Server node
-                        ' and returns every Index text in the document. Item(intLoop3) then takes
-                        ' the one whose position matches this Server. Item returns Nothing once
-                        ' the position is past the end of that list.
-                        wins.Index = isNullStr(xmlServerListNode.SelectNodes("//Server/Index/text()", nsmgr).Item(intLoop3))
-                        wins.IpAddress = isNullStr(xmlServerListNode.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(intLoop3))
+                        ' The paths are relative, so they read only the children of this Server.
+                        wins.Index = isNullStr(xmlServerListNode.SelectSingleNode("Index/text()", nsmgr))
+                        wins.IpAddress = isNullStr(xmlServerListNode.SelectSingleNode("IpAddress/text()", nsmgr))
                         ' Priority stays unset when this Server has no Priority text.
                         ' Index and IpAddress, by contrast, are always passed to isNullStr,
                         ' possibly as Nothing.

@@ -87,13 +87,9 @@ Partial Public Class CMessageUtility
                 DNS.DNSServerList = New DRADEVIO.bt.psa.v4.DataObjectV71.Device.AdminSetting.Network.Parameter.CDNSServerList
                 For Each dnsServerNodes In DNSServerNodeList
                     dnsServer = New DRADEVIO.bt.psa.v4.DataObjectV71.Device.AdminSetting.Network.Parameter.CDnsServer
-                    ' The path starts with //, so it searches the whole document rather than just
-                    ' this Server node. The value for this node is picked by its position i among
-                    ' every Server/Index text in the message. Each Server element therefore needs
-                    ' its own Index and IpAddress text, or the values pair up with the wrong
-                    ' server.
-                    dnsServer.Index = CMessageUtility.isNullStr(dnsServerNodes.SelectNodes("//Server/Index/text()", nsmgr).Item(i))
-                    dnsServer.IpAddress = CMessageUtility.isNullStr(dnsServerNodes.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(i))
+                    ' The paths are relative, so they read only the children of this Server.
+                    dnsServer.Index = CMessageUtility.isNullStr(dnsServerNodes.SelectSingleNode("Index/text()", nsmgr))
+                    dnsServer.IpAddress = CMessageUtility.isNullStr(dnsServerNodes.SelectSingleNode("IpAddress/text()", nsmgr))
                     If Not (dnsServerNodes.SelectSingleNode("Priority/text()", nsmgr) Is Nothing) Then
                         dnsServer.Priority = CMessageUtility.isNullStr(dnsServerNodes.SelectSingleNode("Priority/text()", nsmgr))
                     End If
@@ -409,8 +405,8 @@ Partial Public Class CMessageUtility
                 For Each winsServerNodes In winsServerNodeList
                     winsServer = New DRADEVIO.bt.psa.v4.DataObjectV71.Device.AdminSetting.Network.Parameter.CWinsServer
                     'Index
-                    winsServer.Index = CMessageUtility.isNullStr(winsServerNodes.SelectNodes("//Server/Index/text()", nsmgr).Item(i))
-                    winsServer.IpAddress = CMessageUtility.isNullStr(winsServerNodes.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(i))
+                    winsServer.Index = CMessageUtility.isNullStr(winsServerNodes.SelectSingleNode("Index/text()", nsmgr))
+                    winsServer.IpAddress = CMessageUtility.isNullStr(winsServerNodes.SelectSingleNode("IpAddress/text()", nsmgr))
                     If Not (winsServerNodes.SelectSingleNode("Priority/text()", nsmgr) Is Nothing) Then
                         winsServer.Priority = CMessageUtility.isNullStr(winsServerNodes.SelectSingleNode("Priority/text()", nsmgr))
                     End If

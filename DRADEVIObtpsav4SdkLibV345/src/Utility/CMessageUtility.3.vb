@@ -374,11 +374,9 @@ Namespace Utility
             .DNSServerList = New Parameter.CDNSServerList
             For Each [each] As XmlNode In serverNodes
               tmpDnsServer = New Parameter.CDnsServer
-              ' A path beginning with // is evaluated from the document root, not from [each].
-              ' Taking the ix-th match pairs it with the ix-th Server only while every Server in
-              ' the reply has one Index and one IpAddress.
-              tmpDnsServer.Index = isNullStr([each].SelectNodes("//Server/Index/text()", nsmgr).Item(ix))
-              tmpDnsServer.IpAddress = isNullStr([each].SelectNodes("//Server/IpAddress/text()", nsmgr).Item(ix))
+              ' The paths are relative, so they read only the children of this Server.
+              tmpDnsServer.Index = isNullStr([each].SelectSingleNode("Index/text()", nsmgr))
+              tmpDnsServer.IpAddress = isNullStr([each].SelectSingleNode("IpAddress/text()", nsmgr))
               ' Priority is optional. When this Server has no Priority, the new CDnsServer keeps
               ' its default.
               If [each].SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing Then
@@ -538,11 +536,9 @@ Namespace Utility
 
             For Each [each] As XmlNode In serverNodes
               tmpWinsServerList = New Parameter.CWinsServer
-              ' The ix-th match across the document pairs with the ix-th Server only while each
-              ' Server has one Index and one IpAddress, and no other Server elements come before
-              ' them.
-              tmpWinsServerList.Index = isNullStr([each].SelectNodes("//Server/Index/text()", nsmgr).Item(ix))
-              tmpWinsServerList.IpAddress = isNullStr([each].SelectNodes("//Server/IpAddress/text()", nsmgr).Item(ix))
+              ' The paths are relative, so they read only the children of this Server.
+              tmpWinsServerList.Index = isNullStr([each].SelectSingleNode("Index/text()", nsmgr))
+              tmpWinsServerList.IpAddress = isNullStr([each].SelectSingleNode("IpAddress/text()", nsmgr))
               If [each].SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing Then
                 tmpWinsServerList.Priority = isNullStr([each].SelectSingleNode("Priority/text()", nsmgr))
               End If

@@ -383,11 +383,9 @@ Partial Public Class CMessageUtility
                     .DNSServerList = New Network.Parameter.CDNSServerList()
                     For Each dnsServerNode As XmlNode In dnsServerList
                         dnsServer = New Network.Parameter.CDnsServer
-                        ' The path begins with //, so it searches the whole document rather than
-                        ' below dnsServerNode. Item(index) picks the index-th match in document
-                        ' order and returns Nothing past the end.
-                        dnsServer.Index = isNullStr(dnsServerNode.SelectNodes("//Server/Index/text()", _nameSpace).Item(index))
-                        dnsServer.IpAddress = isNullStr(dnsServerNode.SelectNodes("//Server/IpAddress/text()", _nameSpace).Item(index))
+                        ' The paths are relative, so they read only the children of this Server.
+                        dnsServer.Index = isNullStr(dnsServerNode.SelectSingleNode("Index/text()", _nameSpace))
+                        dnsServer.IpAddress = isNullStr(dnsServerNode.SelectSingleNode("IpAddress/text()", _nameSpace))
                         ' Priority is assigned only when this Server has a Priority text node;
                         ' otherwise the value from the new CDnsServer stays.
                         If dnsServerNode.SelectSingleNode("Priority/text()", _nameSpace) IsNot Nothing Then

@@ -268,13 +268,9 @@ Partial Public Class CMessageUtility
                     For Each WinsServerNode In WinsServerNodeList
                         WinsServer = New CWinsServer()
 
-                        ' "//Server/Index/text()" is rooted at the document even though it is
-                        ' called on WinsServerNode, so it returns the Index text of every Server
-                        ' in the reply. Item(Count) then picks the one at the same position as the
-                        ' current Server. This only pairs correctly while each Server carries
-                        ' exactly one Index and one IpAddress text.
-                        WinsServer.Index = isNullStr(WinsServerNode.SelectNodes("//Server/Index/text()", NamespaceManager).Item(Count))
-                        WinsServer.IpAddress = isNullStr(WinsServerNode.SelectNodes("//Server/IpAddress/text()", NamespaceManager).Item(Count))
+                        ' The paths are relative, so they read only the children of this Server.
+                        WinsServer.Index = isNullStr(WinsServerNode.SelectSingleNode("Index/text()", NamespaceManager))
+                        WinsServer.IpAddress = isNullStr(WinsServerNode.SelectSingleNode("IpAddress/text()", NamespaceManager))
                         ' When a Server has no Priority text, Priority is left at the value a new
                         ' CWinsServer starts with.
                         If WinsServerNode.SelectSingleNode("Priority/text()", NamespaceManager) IsNot Nothing Then

@@ -236,8 +236,8 @@ Namespace Utility
 
                         For Each serverNode As XmlNode In pwsNodes
                             winsServer = New DataObjectV62.Device.AdminSetting.Network.Parameter.CWinsServer
-                            winsServer.Index = isNullStr(serverNode.SelectNodes("//Server/Index/text()", ns).Item(item))
-                            winsServer.IpAddress = isNullStr(serverNode.SelectNodes("//Server/IpAddress/text()", ns).Item(item))
+                            winsServer.Index = isNullStr(serverNode.SelectSingleNode("Index/text()", ns))
+                            winsServer.IpAddress = isNullStr(serverNode.SelectSingleNode("IpAddress/text()", ns))
                             If serverNode.SelectSingleNode("Priority/text()", ns) IsNot Nothing Then
                                 winsServer.Priority = isNullStr(serverNode.SelectSingleNode("Priority/text()", ns))
                             End If

@@ -299,12 +299,10 @@ Namespace Utility
                         '-------------------------------------------------------------------------
                         For Each winsServerNode As XmlNode In winsServerNodes
                             WinsServer = New DataObjectV65.Device.AdminSetting.Network.Parameter.CWinsServer
-                            ' The query returns every Server Index in the document, and Item(i)
-                            ' picks the one that belongs to the current loop pass;
-                            ' XmlNodeList.Item gives Nothing when i is past the end.
-                            WinsServer.Index = isNullStr(winsServerNode.SelectNodes("//Server/Index/text()", nsmgr).Item(i))
+                            ' The paths are relative, so they read only the children of this Server.
+                            WinsServer.Index = isNullStr(winsServerNode.SelectSingleNode("Index/text()", nsmgr))
                             Debug.Print("Index:              {0}", WinsServer.Index)
-                            WinsServer.IpAddress = isNullStr(winsServerNode.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(i))
+                            WinsServer.IpAddress = isNullStr(winsServerNode.SelectSingleNode("IpAddress/text()", nsmgr))
                             Debug.Print("IpAddress:          {0}", WinsServer.IpAddress)
                             ' Priority is optional per server; without it the new object's default
                             ' Priority is kept.

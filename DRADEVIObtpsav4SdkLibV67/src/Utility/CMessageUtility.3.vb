@@ -217,12 +217,9 @@ Namespace Utility
                         .WinsServerList = New DRADEVIO.bt.psa.v4.DataObjectV67.Device.AdminSetting.Network.Parameter.CWinsServerList
                         For Each winsServerNode In winsServerNodeList
                             winsServer = New DRADEVIO.bt.psa.v4.DataObjectV67.Device.AdminSetting.Network.Parameter.CWinsServer
-                            ' The XPath starts with //, so it searches the whole document, not
-                            ' just winsServerNode. Item(count) picks the count-th Index across all
-                            ' servers, which keeps it aligned with the loop position.
-                            ' XmlNodeList.Item returns Nothing when count is past the end.
-                            winsServer.Index = isNullStr(winsServerNode.SelectNodes("//Server/Index/text()", nsmgr).Item(count))
-                            winsServer.IpAddress = isNullStr(winsServerNode.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(count))
+                            ' The paths are relative, so they read only the children of this Server.
+                            winsServer.Index = isNullStr(winsServerNode.SelectSingleNode("Index/text()", nsmgr))
+                            winsServer.IpAddress = isNullStr(winsServerNode.SelectSingleNode("IpAddress/text()", nsmgr))
 
                             ' Priority is optional. When it is absent, the new server keeps its
                             ' default Priority.

@@ -544,12 +544,9 @@ Namespace Utility
                         For Each x As XmlNode In xmlNodeList
 
                             dnsServer = New Device.AdminSetting.Network.Parameter.CDnsServer
-                            ' A path that starts with // ignores the context node x and searches
-                            ' the whole document, so Item(i) picks the value of the i-th Server in
-                            ' document order. That is why a counter is used instead of reading
-                            ' from x. Item returns Nothing when i is past the end.
-                            dnsServer.Index = isNullStr(x.SelectNodes("//Server/Index/text()", nsmgr).Item(i))
-                            dnsServer.IpAddress = isNullStr(x.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(i))
+                            ' The paths are relative, so they read only the children of this Server.
+                            dnsServer.Index = isNullStr(x.SelectSingleNode("Index/text()", nsmgr))
+                            dnsServer.IpAddress = isNullStr(x.SelectSingleNode("IpAddress/text()", nsmgr))
                             If x.SelectSingleNode("Priority/text()", nsmgr) Is Nothing Then
                                 'Priorityが送られてこない場合があるのでその場合は何もしない
                             Else
