@@ -143,6 +143,7 @@ Namespace SdkLibV64s.ExecutableTask
 				End If
 
 			Catch ex As Exception
+				m_ExecuteResult = False
 			Finally
 				RaiseEvent TaskEnd()
 			End Try
@@ -176,6 +177,7 @@ Namespace SdkLibV64s.ExecutableTask
 						ProgressSuspend()
 						If (myConfigure.ShowDialog(Me.m_Parent) = Windows.Forms.DialogResult.Cancel) Then
 							ProgressResume()
+							myConfigure.Dispose()
 							Me.LastError = ESDKLIBERROR.USER_CANCEL
 							Return False
 						End If
@@ -183,6 +185,7 @@ Namespace SdkLibV64s.ExecutableTask
 						' The dialog may hand back edited management info, so the reconnect uses
 						' the user's new settings.
 						m_DeviceManagementInfo = myConfigure.DeviceManagementInfoData
+						myConfigure.Dispose()
 						'再接続
 						If (Not Connect(m_DeviceManagementInfo)) Then
 							Me.LastError = ESDKLIBERROR.CONNECT
@@ -212,6 +215,7 @@ Namespace SdkLibV64s.ExecutableTask
 						m_DeviceManagementInfo.OpenApiInfo.ConfirmedSsl = True
 					Else
 						ProgressResume()
+						warningForm.Dispose()
 						Me.LastError = ESDKLIBERROR.USER_CANCEL
 						Return False
 					End If
@@ -234,9 +238,11 @@ Namespace SdkLibV64s.ExecutableTask
 					If Not (su.ShowDialog(m_Parent) = DialogResult.OK) Then
 						'ProgressResume
 						ProgressResume()
+						su.Dispose()
 						Me.LastError = ESDKLIBERROR.USER_CANCEL
 						Return False
 					End If
+					su.Dispose()
 					'ProgressResume
 					ProgressResume()
 				End If
@@ -258,12 +264,14 @@ Namespace SdkLibV64s.ExecutableTask
 						ProgressSuspend()
 						If (myconf.ShowDialog(Me.m_Parent) = Windows.Forms.DialogResult.Cancel) Then
 							ProgressResume()
+							myconf.Dispose()
 							Me.LastError = ESDKLIBERROR.USER_CANCEL
 							Return False
 						End If
 						' Management info may now carry the newly entered admin password for the
 						' second attempt.
 						m_DeviceManagementInfo = myconf.DeviceManagementInfo
+						myconf.Dispose()
 						'ProgressResume
 						ProgressResume()
 					End If
@@ -336,6 +344,7 @@ Namespace SdkLibV64s.ExecutableTask
 				End If
 				Return True
 			Catch ex As Exception
+				Me.m_ErrorCode = IExecutableTask.EErrorCode.GetError
 			Finally
 				Try
 					RaiseEvent NextProgress(100)
