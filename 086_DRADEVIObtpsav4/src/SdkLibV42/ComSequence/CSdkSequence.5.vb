@@ -49,8 +49,7 @@ Namespace SdkLibV42.ComSequence
                         Continue For
                     End If
                     ' An exception for one entry is logged here and the loop goes on to the next
-                    ' entry; only a device
-                    ' refusal ends the loop early.
+                    ' entry; only a device refusal ends the loop early.
                     Try
 
                         ' Example: entry 12 with a random value of 83421 gives
