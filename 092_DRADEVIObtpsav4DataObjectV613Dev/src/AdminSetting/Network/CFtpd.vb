@@ -113,7 +113,7 @@ Namespace AdminSetting.Network
             Dim objInfo As New CFtpd()
 
             objInfo.Enable = Me.Enable
-            objInfo.FtpPrintPasswordChange = Me.FtpPrintPasswordChange
+            objInfo.FtpPrintPasswordChange = Me.FtpPrintPasswordChange.Copy()
             objInfo.PortCommandSecurity = Me.PortCommandSecurity
             objInfo.CommandProhibition = Me.CommandProhibition
 
