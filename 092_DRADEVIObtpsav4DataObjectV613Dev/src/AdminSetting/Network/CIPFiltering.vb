@@ -262,6 +262,7 @@ Namespace AdminSetting.Network
                 ' Getter and setter both work on copies, so a caller cannot change the stored data
                 ' through a reference it passed in or got back. XmlIgnore keeps it out of the XML,
                 ' and Copy and Equals leave it out as well.
+                If Me.myPacketFilteringTotalNGData Is Nothing Then Return Nothing
                 Return Me.myPacketFilteringTotalNGData.Copy()
             End Get
             Set(ByVal value As CPacketFilterDataCheck)
@@ -282,6 +283,7 @@ Namespace AdminSetting.Network
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property GetPacketFilteringTotalOKData() As CPacketFilterDataCheck
             Get
+                If Me.myPacketFilteringTotalOKData Is Nothing Then Return Nothing
                 Return Me.myPacketFilteringTotalOKData.Copy()
             End Get
             Set(ByVal value As CPacketFilterDataCheck)
