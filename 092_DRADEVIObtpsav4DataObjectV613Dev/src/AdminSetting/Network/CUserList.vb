@@ -104,7 +104,7 @@ Namespace AdminSetting.Network
                     Return index
                 End If
             Next
-            Return Nothing
+            Return -1
         End Function
 
         ''' <summary>
