@@ -269,7 +269,7 @@ Public Class COperationLevel
             ' neither a Boolean word nor a number.
             If Me.IsMagnificationLock.Equals(.IsMagnificationLock) = False Then Return False
             If Me.IsOverlayLock.Equals(.IsOverlayLock) = False Then Return False
-            If Me.IsAddressLock.Equals(.IsAddressLock) = False Then Return False
+            If String.Equals(Me.AddressLock, .AddressLock) = False Then Return False
             If Me.IsDeleteJobLock.Equals(.IsDeleteJobLock) = False Then Return False
             If Me.IsPriorityJobChangeLock.Equals(.IsPriorityJobChangeLock) = False Then Return False
             ' This and the lines that compare raw strings are ordinal and case-sensitive, so ""
