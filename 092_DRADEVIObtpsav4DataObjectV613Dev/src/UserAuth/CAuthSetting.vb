@@ -223,8 +223,7 @@ Namespace UserAuth
 
 		''' <summary>
 		''' Child settings are copied through their own Copy methods. BoxOperation is a String and
-		''' cannot be changed in place, so sharing it is harmless. ServerDetailEditFlag and
-		''' ServerDownEditFlag are not assigned, so the clone keeps Registered from the constructor.
+		''' cannot be changed in place, so sharing it is harmless.
 		''' </summary>
 		Public Function Copy() As CAuthSetting
 			Dim objClone As New CAuthSetting
@@ -240,6 +239,8 @@ Namespace UserAuth
 			objClone.AuthDataSearch = Me.AuthDataSearch.Copy
 			objClone.StrengthenAuthSetting = Me.StrengthenAuthSetting.Copy
 			objClone.ServerEditFlag = Me.ServerEditFlag
+			objClone.ServerDetailEditFlag = Me.ServerDetailEditFlag
+			objClone.ServerDownEditFlag = Me.ServerDownEditFlag
 			'２次元バーコード認証源用
 			objClone.ExtensionServerEditFlag = Me.ExtensionServerEditFlag
 			objClone.JobExecutionEditFlag = Me.JobExecutionEditFlag
@@ -494,7 +495,7 @@ Namespace UserAuth
 							Case Else
 								Return EAuthMode.ErrorMode
 						End Select
-					Case "DeviceAndServer"
+					Case "DeviceAndServer", "DeviceAndExtServer"
 						Select Case Me.TrackMode.TrackType
 							Case "None"
 								Return EAuthMode.DeviceServer
@@ -507,7 +508,6 @@ Namespace UserAuth
 						End Select
 					Case "MiddleServer"
 						Return EAuthMode.MiddleServer
-					Case "DeviceAndExtServer"
 					Case Else
 						Return EAuthMode.ErrorMode
 				End Select
