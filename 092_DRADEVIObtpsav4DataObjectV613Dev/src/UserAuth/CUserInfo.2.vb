@@ -385,7 +385,9 @@ Namespace UserAuth
                 Case CAuthDeviceSetting.AuthDataTypeEnum.Android
                     ' Here / divides as Double and CInt rounds half to even: 7 characters give
                     ' 3.5, then 4, so the text is padded to 8.
-                    fillCount = CInt(Me.UserAuthData.AuthData.Length / 2)
+                    If Not (Me.UserAuthData.AuthData Is Nothing) Then
+                        fillCount = CInt(Me.UserAuthData.AuthData.Length / 2)
+                    End If
                 Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                     If Not (Me.UserAuthData.AuthData Is Nothing) Then
                         fillCount = Me.UserAuthData.AuthData.Length \ 2
@@ -394,8 +396,10 @@ Namespace UserAuth
             ' PadRight never shortens. Felica text "0123456789ABCDEF" (16 characters) gets 16 'F's
             ' appended to reach 32, while 40 characters stay 40. A None type leaves fillCount 0
             ' and the text unchanged. The result replaces UserAuthData.AuthData on the record;
-            ' AuthData2 is not padded. AuthData must not be Nothing here.
-            Me.UserAuthData.AuthData = Me.UserAuthData.AuthData.PadRight(fillCount * 2, "F"c)
+            ' AuthData2 is not padded. A Nothing AuthData is left as Nothing.
+            If Not (Me.UserAuthData.AuthData Is Nothing) Then
+                Me.UserAuthData.AuthData = Me.UserAuthData.AuthData.PadRight(fillCount * 2, "F"c)
+            End If
         End Sub
         ''' <summary>
         ''' 認証デバイスパッケージデータレコード取得
