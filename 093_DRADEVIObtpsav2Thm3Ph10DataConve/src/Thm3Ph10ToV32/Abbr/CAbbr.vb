@@ -67,7 +67,7 @@ Namespace Thm3Ph10ToV32.Abbr
 			Dim objTarget As CAbbrCollection = objUnityAbbrCollection
 
 			' 処理対象件数がある場合は、処理を行なう
-			If (intStartIndex < objTarget.Count - 1) Then
+			If (intStartIndex <= objTarget.Count - 1) Then
 				For intLoop = intStartIndex To objTarget.Count - 1
 					' Only slots flagged Delete or Overwrite are taken as reusable targets; all
 					' other slots are left untouched.
@@ -85,7 +85,7 @@ Namespace Thm3Ph10ToV32.Abbr
 					For Each objTigrisAbbr As CABUDataInfo In objTigrisAbbrCollection
 						Select Case objTigrisAbbr.EditMode
 							Case 1, 2, 3
-								If IsEnabledComMode(objTigrisAbbr) Then
+								If IsEnabledComMode(objTigrisAbbr) AndAlso intMoveCount < intTargetCount Then
 									' Each converted entry overwrites the next reused slot in the
 									' order those slots were found, so entries land in input
 									' order.
