@@ -31,9 +31,9 @@ Public Class CTrack
         Dim intCheckListCounter As Integer = 0
         Dim intRetCount As Integer
 
-        ' Runs only when the start index is before the last element. Otherwise nothing is
+        ' Runs only when the start index is at or before the last element. Otherwise nothing is
         ' overwritten and 0 is returned.
-        If intStartIndex < objUnityTrackCollection.Count - 1 Then
+        If intStartIndex <= objUnityTrackCollection.Count - 1 Then
             '編集対象(ADD/MODIFY)となっているものについて個数とインデックスを求める
             For intCnt1 As Integer = intStartIndex To objUnityTrackCollection.Count - 1
                 Select Case objUnityTrackCollection.Item(intCnt1).EditFlag()
@@ -52,10 +52,11 @@ Public Class CTrack
                 'ここに来る場合Unity側でADDもしくはMODIFYのフラグが立っているものに限り上書きしてもかまわない
                 For Each objTigrisTrack As DRADEVIO.bt.psa.v3.PsaV1Plus.Thames3.Auth.Data.Info.CTrackInfo In objTigrisTrackCollection
                     ' Named source records are paired in order with the collected slots, the first
-                    ' named record going to the lowest index. There must be no more named records
-                    ' than collected slots.
+                    ' named record going to the lowest index. The move stops once the collected
+                    ' slots are used up.
                     If objTigrisTrack.TrackName <> "" Then
                         'トラック名が空でない場合のみ移行を行う
+                        If intCheckListCounter >= intReplaceTargetCounter Then Exit For
                         ConvertItem(objTigrisTrack, objUnityTrackCollection.Item(intReplaceTargetList(intCheckListCounter)))
                         ' This count is also the return value: the number of slots overwritten.
                         intCheckListCounter += 1
