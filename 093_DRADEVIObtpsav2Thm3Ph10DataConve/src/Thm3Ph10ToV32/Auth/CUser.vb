@@ -31,9 +31,9 @@ Public Class CUser
         Dim intCheckListCounter As Integer = 0
         Dim intRetCount As Integer
 
-        ' Runs only when the start index is before the last element. Otherwise no slot is touched
+        ' Runs only when the start index is within the collection. Otherwise no slot is touched
         ' and 0 is returned.
-        If intStartIndex < objUnityUserCollection.Count - 1 Then
+        If intStartIndex < objUnityUserCollection.Count Then
             '編集対象(ADD/MODIFY)となっているものについて個数とインデックスを求める
             For intCnt1 As Integer = intStartIndex To objUnityUserCollection.Count - 1
                 Select Case objUnityUserCollection.Item(intCnt1).EditFlag()
@@ -52,10 +52,11 @@ Public Class CUser
                 'ここに来る場合Unity側でADDもしくはMODIFYのフラグが立っているものに限り上書きしてもかまわない
                 For Each objTigrisUser As DRADEVIO.bt.psa.v3.PsaV1Plus.Thames3.Auth.Data.Info.CUserInfo In objTigrisUserCollection
                     ' Named users fill the collected slots in order, so the third named user
-                    ' overwrites the third ADD or MODIFY slot. There must be no more named users
-                    ' than such slots.
+                    ' overwrites the third ADD or MODIFY slot. The move stops once such slots
+                    ' are used up.
                     If objTigrisUser.UserName <> "" Then
                         'ユーザ名が空でない場合のみ移行を行う
+                        If intCheckListCounter >= intReplaceTargetCounter Then Exit For
                         ConvertItem(objTigrisUser, objUnityUserCollection.Item(intReplaceTargetList(intCheckListCounter)))
                         ' This count is also returned as the number of users written.
                         intCheckListCounter += 1
