@@ -55,9 +55,9 @@ Namespace Thm3Ph10ToV40.Abbr
 
             With objUnityAbbrCollection
 
-                ' The scan only runs when intStartIndex is below Count - 1. For example, with
-                ' Count 10 and a start of 9, nothing is moved and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' The scan only runs when intStartIndex is below Count. For example, with
+                ' Count 10 and a start of 10, nothing is moved and 0 is returned.
+                If intStartIndex < .Count Then
 
                     For i = intStartIndex To .Count - 1
 
@@ -85,6 +85,7 @@ Namespace Thm3Ph10ToV40.Abbr
                                      CABUDataInfo.EEditMode.Change, _
                                      CABUDataInfo.EEditMode.Read
                                     If IsEnabledComMode(objAbbr) = True Then
+                                        If intExecCount >= intMoveCount Then Exit For
                                         ' ConvertItem edits the slot in place. Fields that it does
                                         ' not set for this ComMode keep the values of the entry
                                         ' that was in the slot before.
