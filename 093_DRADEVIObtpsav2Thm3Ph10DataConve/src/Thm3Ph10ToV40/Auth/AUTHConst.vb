@@ -59,9 +59,9 @@ Namespace Thm3Ph10ToV40.Auth
 
             '移動チェック
             With objUnityUserCollection
-                ' If the start index is at the last slot or beyond, nothing is scanned and 0 is
-                ' returned. For example, with Count 5 the start index must be 3 or less.
-                If intStartIndex < .Count - 1 Then
+                ' If the start index is beyond the last slot, nothing is scanned and 0 is
+                ' returned. For example, with Count 5 the start index must be 4 or less.
+                If intStartIndex < .Count Then
                     For intUserIndexCheck = intStartIndex To .Count - 1
                         Select Case .Item(intUserIndexCheck).EditFlag
                             Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Appended
@@ -77,9 +77,10 @@ Namespace Thm3Ph10ToV40.Auth
                         Dim objThames3User As Info.CUserInfo
                         For Each objThames3User In objTigrisUserCollection
                             If objThames3User.UserName <> "" Then
-                                ' Each named source user fills the next recorded slot, so there
-                                ' must be at least as many recorded slots as named users. Slots
+                                ' Each named source user fills the next recorded slot; named
+                                ' users beyond the recorded slots are not merged. Slots
                                 ' left over keep their Add or Insert flag.
+                                If intUserMoveCounter >= intUserMoveCheckCount Then Exit For
                                 ConvertItem(objThames3User, .Item(intUserMoveCheck(intUserMoveCounter)))
                                 intUserMoveCounter += 1
                             End If
@@ -184,7 +185,7 @@ Namespace Thm3Ph10ToV40.Auth
             With objUnityTrackCollection
                 ' Same slot rules as CUser.MoveCollection: only Add or Insert slots from the start
                 ' index onward are used, filled in order, one per named track.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For intTrackIndexCheck = intStartIndex To .Count - 1
                         Select Case .Item(intTrackIndexCheck).EditFlag
                             Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Appended
@@ -198,6 +199,7 @@ Namespace Thm3Ph10ToV40.Auth
                         Dim objThames3Track As Info.CTrackInfo
                         For Each objThames3Track In objTigrisTrackCollection
                             If objThames3Track.TrackName <> "" Then
+                                If intTrackMoveCounter >= intTrackMoveCheckCount Then Exit For
                                 ConvertItem(objThames3Track, .Item(intTrackMoveCheck(intTrackMoveCounter)))
                                 intTrackMoveCounter += 1
                             End If
