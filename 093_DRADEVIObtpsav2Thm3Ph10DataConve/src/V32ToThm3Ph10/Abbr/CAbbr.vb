@@ -86,10 +86,11 @@ Namespace V32ToThm3Ph10.Abbr
                             '開封先情報
                             Select Case objUnityAbbr.EditFlag
                                 ' Entries pass the same flag filter as in CreateCollection. Each
-                                ' entry that passes takes the next recorded slot, so there must be
-                                ' at least as many recorded slots as such entries.
+                                ' entry that passes takes the next recorded slot, and the move
+                                ' stops once the recorded slots are used up.
                                 Case DataObject.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                         DataObject.Device.Common.CEnumDefine.EEditFlag.Appended, DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If intMoveCounter >= intAbbrMoveCheckCount Then Exit For
                                     ConvertItem(objUnityAbbr, .Item(intAbbrMoveCheck(intMoveCounter)), objTigrisDeviceInfo, blnFromDeviceImport, eumSelectFaxType)
                                     intMoveCounter += 1
                                 Case Else
