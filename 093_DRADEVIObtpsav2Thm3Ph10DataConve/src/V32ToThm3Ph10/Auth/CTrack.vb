@@ -83,6 +83,7 @@ Namespace V32ToThm3Ph10.Auth
 									' Taken-over records fill the free slots in the order both are
 									' met, so in the example above the first two go to slots 2 and
 									' 4.
+									If intFormIndex >= intTargetCount Then Exit For
 									CTrack.ConvertItem(objUnityTrack, .Item(intTargetIndex(intFormIndex)))
 									intFormIndex += 1
 								Case Else
