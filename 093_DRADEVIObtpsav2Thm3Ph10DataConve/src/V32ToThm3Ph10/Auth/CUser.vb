@@ -85,6 +85,7 @@ Namespace V32ToThm3Ph10.Auth
 								   , KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
 									' Taken-over users fill the free slots in the order both are
 									' met, and every one is given the same track collection.
+									If intFormIndex >= intTargetCount Then Exit For
 									CUser.ConvertItem(objUnityUser, .Item(intTargetIndex(intFormIndex)), objTigrisTrackCollection)
 									intFormIndex += 1
 								Case Else
