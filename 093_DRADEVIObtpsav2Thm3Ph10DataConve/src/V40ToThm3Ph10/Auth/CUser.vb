@@ -66,6 +66,7 @@ Namespace V40ToThm3Ph10.Auth
 
                                         ' Users are paired with the collected entries in order, so
                                         ' the nth convertible user fills the nth slot.
+                                        If (intObjumaIndex >= intMoveTargetCount) Then Exit For
                                         ConvertItem(objUnityUser, objTigrisUserCollection.Item(intTargetArray(intObjumaIndex)), objTigrisTrackCollection)
 
                                         intObjumaIndex += 1
