@@ -6,15 +6,51 @@ Namespace V20toV613.UserAuth
         ''' oAppOption reaches only the 6.1.3 step; the 2.3 and 3.0 conversions run without it.
         ''' </summary>
         Public Shared Function CreateCollection(ByVal sourceList As BRIBERIA.v2.DataObject.Device.UserAuth.CUserInfoCollection, ByVal oAppOption As BRIBERIA.v2.Plugin.InterfaceDefine.AppOption.CAppOption) As BRIBERIA.v4.DataObjectV613.Device.UserAuth.CUserInfoCollection
-            Return BRIBERIA.v4.DataConvertV613.UnityToUnity.V30toV613.UserAuth.CUser.CreateCollection(BRIBERIA.v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CUser.CreateCollection(BRIBERIA.v2.DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.CreateCollection(sourceList)), oAppOption)
+            Dim returnvalue As BRIBERIA.v4.DataObjectV613.Device.UserAuth.CUserInfoCollection = BRIBERIA.v4.DataConvertV613.UnityToUnity.V30toV613.UserAuth.CUser.CreateCollection(BRIBERIA.v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CUser.CreateCollection(BRIBERIA.v2.DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.CreateCollection(sourceList)), oAppOption)
+            For i As Integer = 0 To sourceList.Count - 1
+                ApplyOtherFunctionLimit(sourceList(i), returnvalue(i))
+            Next
+            Return returnvalue
         End Function
+
+        Private Shared Sub ApplyOtherFunctionLimit(ByVal source As BRIBERIA.v2.DataObject.Device.UserAuth.CUserInfo, ByVal dest As BRIBERIA.v4.DataObjectV613.Device.UserAuth.CUserInfo)
+            Dim blnOther As Boolean = source.AuthUserSetting.FunctionLimit.IsEnableOther
+            With dest.AuthUserSetting.FunctionLimit
+                .IsEnableAddressManualInput = blnOther
+                .IsEnableScanToUsb = blnOther
+                .IsEnableMobilePrint = blnOther
+                .IsEnableWebBrowser = blnOther
+                .IsEnableUsbRead = blnOther
+                .IsEnableAuthDevice = blnOther
+            End With
+        End Sub
 
         ''' <summary>
         ''' The source is built into a full 3.0 collection first and then moved into destList from
         ''' intStartIndex. oAppOption is used only by the 6.1.3 move.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As BRIBERIA.v2.DataObject.Device.UserAuth.CUserInfoCollection, ByRef destList As BRIBERIA.v4.DataObjectV613.Device.UserAuth.CUserInfoCollection, ByVal intStartIndex As Integer, ByVal oAppOption As BRIBERIA.v2.Plugin.InterfaceDefine.AppOption.CAppOption) As Integer
-            Return BRIBERIA.v4.DataConvertV613.UnityToUnity.V30toV613.UserAuth.CUser.MoveCollection(BRIBERIA.v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CUser.CreateCollection(BRIBERIA.v2.DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.CreateCollection(sourceList)), destList, intStartIndex, oAppOption)
+            Dim v30List As BRIBERIA.v3.DataObjectV30.Device.UserAuth.CUserInfoCollection = BRIBERIA.v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CUser.CreateCollection(BRIBERIA.v2.DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.CreateCollection(sourceList))
+            ' The slots the 6.1.3 move fills (Added or Deleted from intStartIndex on), taken before
+            ' the move rewrites their flags; the n-th moved source item lands in the n-th slot.
+            Dim slots As New List(Of BRIBERIA.v4.DataObjectV613.Device.UserAuth.CUserInfo)
+            For i As Integer = Math.Max(intStartIndex, 0) To destList.Count - 1
+                Select Case destList(i).EditFlag
+                    Case BRIBERIA.v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended, BRIBERIA.v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
+                        slots.Add(destList(i))
+                End Select
+            Next
+            Dim intResult As Integer = BRIBERIA.v4.DataConvertV613.UnityToUnity.V30toV613.UserAuth.CUser.MoveCollection(v30List, destList, intStartIndex, oAppOption)
+            Dim intMoved As Integer = 0
+            For i As Integer = 0 To v30List.Count - 1
+                Select Case v30List(i).EditFlag
+                    Case BRIBERIA.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, BRIBERIA.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted, BRIBERIA.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                        If intMoved >= intResult Then Exit For
+                        ApplyOtherFunctionLimit(sourceList(i), slots(intMoved))
+                        intMoved += 1
+                End Select
+            Next
+            Return intResult
         End Function
 
         ''' <summary>
