@@ -53,10 +53,10 @@ Public Class CAbbr
         Dim intCount As Integer = 0
         Dim intDestCount As Integer = 0
 
-        ' Nothing is changed and 0 is returned unless intStartIndex is below destList.Count - 1.
-        ' For example, with 5 items, start index 3 scans items 3 and 4, while start index 4 skips
-        ' the whole method.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is changed and 0 is returned unless intStartIndex is below destList.Count.
+        ' For example, with 5 items, start index 3 scans items 3 and 4, while start index 4 scans
+        ' item 4 only.
+        If intStartIndex < destList.Count Then
             For i = intStartIndex To destList.Count - 1
                 ' Items from intStartIndex onward flagged Delete or Update become the slots that
                 ' converted source entries are written into, in ascending index order.
@@ -72,9 +72,8 @@ Public Class CAbbr
 
             If intCount > 0 Then
                 ' Qualifying source entries (Add, Same or Delete, and not filtered out by send
-                ' mode) fill the collected slots in source order. There must be no more of them
-                ' than there are slots, or intIndexArray(intDestCount) throws
-                ' IndexOutOfRangeException.
+                ' mode) fill the collected slots in source order. Entries beyond the slots found
+                ' are not moved.
                 For Each oAbbr In sourceList
                     Select Case oAbbr.EditFlag
                         Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -83,6 +82,7 @@ Public Class CAbbr
                             If IsEnableSendMode(oAbbr) = True Then
                                 ' The slot is not Nothing, so ConvertItem fills that existing item
                                 ' in place. Its EditFlag is replaced by the mapped source flag.
+                                If intDestCount >= intCount Then Exit For
                                 ConvertItem(oAbbr, destList(intIndexArray(intDestCount)))
                                 intDestCount += 1
                             End If
