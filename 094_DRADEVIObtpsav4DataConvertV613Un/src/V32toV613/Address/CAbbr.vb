@@ -38,8 +38,8 @@ Namespace V32toV613.Address
         ''' Overwrites existing destination rows instead of adding new ones. Rows from intStartIndex
         ''' onward whose edit flag is Add or Update are collected in order, and each qualifying
         ''' source entry is written into the next collected row. Rows are collected only when
-        ''' intStartIndex is less than Count - 1: with 5 rows, a start index of 0 to 3 qualifies,
-        ''' while 4 or more returns 0. The return value is how many rows were written.
+        ''' intStartIndex is less than Count: with 5 rows, a start index of 0 to 4 qualifies,
+        ''' while 5 or more returns 0. The return value is how many rows were written.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As v3.DataObjectV32.Device.Address.CAbbrCollection, ByRef destList As v4.DataObjectV613.Device.Address.CAbbrCollection, ByVal intStartIndex As Integer) As Integer
             Dim _Source As v3.DataObjectV32.Device.Address.CAbbr
@@ -53,7 +53,7 @@ Namespace V32toV613.Address
                 ' 空欄挿入は、先頭1行は現在サポートしていない
                 ' 設定値更新も、先頭の数行分は入っていないので
                 ' 見合う行が存在するか
-                If intStartIndex < ((.Count) - 1) Then
+                If intStartIndex < (.Count) Then
 
                     ' 存在する場合、Add・UPDATE レコードの行番号を配列に入れる
                     For _i = intStartIndex To .Count - 1
@@ -75,9 +75,8 @@ Namespace V32toV613.Address
 
                     ' Add・UPDATEレコードがあった場合データを移送
                     If _Edit > 0 Then
-                        ' The number of qualifying source entries must not exceed _Edit.
-                        ' _ReturnValue indexes _arrEditFlag directly, so a fourth entry against
-                        ' three collected rows throws IndexOutOfRangeException.
+                        ' Qualifying source entries beyond the _Edit collected rows are not
+                        ' moved.
                         For Each _Source In sourceList
                             Select Case _Source.EditFlag
                                 ' Source entries flagged None are moved along with Add and Update
@@ -97,6 +96,7 @@ Namespace V32toV613.Address
                                     ' The destination row already exists, so ConvertItem fills it
                                     ' in place rather than creating a new item, and its return
                                     ' value is not needed.
+                                    If _ReturnValue >= _Edit Then Exit For
                                     ConvertItem(_Source, .Item(_arrEditFlag(_ReturnValue)))
                                     _ReturnValue += 1
                             End Select
