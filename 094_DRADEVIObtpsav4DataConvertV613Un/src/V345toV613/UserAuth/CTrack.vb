@@ -44,9 +44,9 @@ Namespace V345toV613.UserAuth
             Dim destIndex As Integer = 0
 
             With destList
-                ' Nothing is copied unless intStartIndex is below the last index. With Count 4 and
-                ' intStartIndex 3 the test is false, and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is copied unless intStartIndex is at or below the last index. With Count 4
+                ' and intStartIndex 3 the test is true, and the last item is still checked.
+                If intStartIndex <= .Count - 1 Then
                     For ii = intStartIndex To .Count - 1
                         ' 編集フラグが追加/編集以外なら飛ばす。
                         Select Case .Item(ii).EditFlag
@@ -73,9 +73,8 @@ Namespace V345toV613.UserAuth
                         For Each aInfo As DataObjectV345.Device.UserAuth.CTrackInfo In sourceList
 
                             ' Source items flagged None, Add or Edit fill the recorded positions
-                            ' in order, and other flags are skipped. The source must not have more
-                            ' such items than there are recorded positions, or
-                            ' listIndex(destIndex) goes out of range.
+                            ' in order, and other flags are skipped. Such items beyond the
+                            ' recorded positions are not written.
                             Select Case aInfo.EditFlag
 
                                 Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, _
@@ -83,6 +82,7 @@ Namespace V345toV613.UserAuth
                                      DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The conversion is written into the existing dest item, so
                                     ' the list keeps its items and only their contents change.
+                                    If destIndex >= intCopyCount Then Exit For
                                     ConvertItem(aInfo, .Item(listIndex(destIndex)), IsMonochrome)
                                     destIndex += 1
 
