@@ -44,9 +44,9 @@ Namespace V34toV613.Address
             Dim i As Integer
 
             With destList
-                ' Slots are collected only when intStartIndex is below Count - 1. Otherwise the
+                ' Slots are collected only when intStartIndex is below Count. Otherwise the
                 ' method returns 0.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         ' Every item from intStartIndex on must be a V613 CAbbr, or the cast
                         ' throws.
@@ -64,7 +64,7 @@ Namespace V34toV613.Address
                         For Each childObject As DataObjectV34.Device.Address.CAbbr In sourceList
                             Select Case childObject.EditFlag
                                 Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
-                                    If IsEnableSendMode(childObject) Then
+                                    If iIndex < rLen AndAlso IsEnableSendMode(childObject) Then
                                         ' A non-Nothing dest makes ConvertItem write into the
                                         ' existing item rather than create one, so the entry keeps
                                         ' its position in destList. iIndex advances only for
