@@ -45,9 +45,9 @@ Namespace V40toV613.Address
             Dim intLoop As Integer = 0
             Dim intCount As Integer = 0
             With destList
-                ' Nothing is written and 0 is returned unless intStartIndex is below the last
+                ' Nothing is written and 0 is returned unless intStartIndex is at most the last
                 ' index of destList.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Only entries flagged Add or Edit, from intStartIndex on, become target
                     ' slots, in index order.
                     For iIndex As Integer = intStartIndex To .Count - 1
@@ -63,14 +63,15 @@ Namespace V40toV613.Address
                     ' entries are written into entries 3 and 5, and 2 is returned.
                     If intLoop > 0 Then
                         ' Source entries with an edit flag other than None, Add or Edit, or with
-                        ' an excluded send mode, take no slot. The qualifying entries must not
-                        ' outnumber the slots, since addressList holds only intLoop indexes.
+                        ' an excluded send mode, take no slot. Qualifying entries beyond the
+                        ' intLoop slots are not written.
                         For Each source As DataObjectV40.Device.Address.CAbbr In sourceList
                             Select Case source.EditFlag
                                 Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(source) Then
+                                        If intCount >= intLoop Then Exit For
                                         ConvertItem(source, .Item(addressList(intCount)))
                                         intCount += 1
                                     End If
