@@ -189,6 +189,8 @@ Namespace V521toV613.UserAuth
                             .EnablePrint2 = "All"
                         ElseIf source.PublicUserSetting.BwPrint.IsPrint Then
                             .EnablePrint2 = "BlackOnly"
+                        Else
+                            .EnablePrint2 = "Off"
                         End If
                     Else
                         .EnablePrint2 = "Off"
@@ -200,6 +202,8 @@ Namespace V521toV613.UserAuth
                             .EnablePrintSend2 = "All"
                         ElseIf source.PublicUserSetting.BwPrint.IsPrint Then
                             .EnablePrintSend2 = "BlackOnly"
+                        Else
+                            .EnablePrintSend2 = "Off"
                         End If
                     Else
                         .EnablePrintSend2 = "Off"
@@ -224,6 +228,8 @@ Namespace V521toV613.UserAuth
                             .EnableCopy2 = "All"
                         ElseIf source.PublicUserSetting.BwPrint.IsPrint Then
                             .EnableCopy2 = "BlackOnly"
+                        Else
+                            .EnableCopy2 = "Off"
                         End If
                     Else
                         .EnableCopy2 = "Off"
