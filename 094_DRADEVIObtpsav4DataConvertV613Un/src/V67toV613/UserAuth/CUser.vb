@@ -42,9 +42,9 @@ Namespace V67toV613.UserAuth
 
             Dim I As Integer = 0
             Dim intCounter As Integer = 0
-            ' Nothing is moved unless intStartIndex is below the last index. For example, with 5
-            ' entries a start of 4 or more returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved unless intStartIndex is at most the last index. For example, with 5
+            ' entries a start of 5 or more returns 0.
+            If intStartIndex <= destList.Count - 1 Then
                 ' Only slots flagged Add or None are collected as writable targets. Other slots
                 ' are skipped and stay untouched. destItemIndex grows by one per hit, so it holds
                 ' the usable positions in ascending order.
@@ -59,13 +59,13 @@ Namespace V67toV613.UserAuth
                 Next
                 If intCounter > 0 Then
                     ' Source items flagged None, Add or Update fill the collected slots in order.
-                    ' Any other flag is skipped and uses no slot. The slots must be at least as
-                    ' many as these items, or destItemIndex(I) runs past the array and throws
-                    ' IndexOutOfRangeException.
+                    ' Any other flag is skipped and uses no slot. Items beyond the collected
+                    ' slots are not copied.
                     For Each currentSource In sourceList
                         Select Case currentSource.EditFlag
                             Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' copy the item
+                                If I >= intCounter Then Exit For
                                 ConvertItem(currentSource, destList(destItemIndex(I)), oAppOption, IsMonochrome)
                                 I += 1
                             Case Else
