@@ -304,6 +304,8 @@ Public Class JoumonMainForm
             ' Loading the existing templates is what lets VerifyMatchN in captureFinish detect a
             ' duplicate enrolment.
             If m_Joumon.AddStoredTemplateForVerify(StoredTemplate) = False Then
+                m_Joumon.CloseDevice()
+                m_Joumon = Nothing
                 Return (False)
             End If
         Next
