@@ -101,6 +101,8 @@ Public Class CAuthRestoreWriteSequence
 
         If MyBase.m_targetDevice Is Nothing Then
             m_ExecuteResult = False
+            RaiseEvent TakEnd()
+            Exit Sub
         End If
 
 
@@ -355,6 +357,9 @@ Public Class CAuthRestoreWriteSequence
         '本体サポート情報取得
         If (Not GetDeviceInfo_SupportFunction()) Then
             LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+            Logout()
+            myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+            myLogger.Close()
             Return False
         End If
 
@@ -383,6 +388,7 @@ Public Class CAuthRestoreWriteSequence
                 RaiseEvent PauseProgress(True)
 
                 CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
 
                 RaiseEvent PauseProgress(False)
 
@@ -468,16 +474,19 @@ Public Class CAuthRestoreWriteSequence
 
             ' Colons in the host address become underscores so an IPv6 address gives a valid
             ' Windows file name, e.g. "fe80::1" becomes "fe80__1".
-            AuthBackupFile = m_DataFolder & System.IO.Path.DirectorySeparatorChar & _
-                CBackupConst.GetBackupFileName(m_DeviceManagementInfo.HostAddress.Replace(":", "_"), CBackupConst.EFunctionType.EOTHER)
+            If AuthBackupFlg Then
+                AuthBackupFile = m_DataFolder & System.IO.Path.DirectorySeparatorChar & _
+                    CBackupConst.GetBackupFileName(m_DeviceManagementInfo.HostAddress.Replace(":", "_"), CBackupConst.EFunctionType.EOTHER)
 
-            ' The safety copy is encrypted with m_CryptoKey and saved before the first write to
-            ' the device. If the save fails, the device is left untouched.
-            oBackupObject = CBackupDataFactory.CreateSystemBackupContainer(CConvertUtil.ConvertDeviceManagementInfo(m_DeviceManagementInfo), m_targetDevice, CBackupConst.EFunctionType.EOTHER)
-            AuthBackupResult = CBackupDataFactory.SaveWithCryptoTo(oBackupObject, AuthBackupFile, m_CryptoKey)
-            If AuthBackupResult = False Then
-                LastError = ESDKLIBERROR.SAVE_BACKUP_ERROR
-                Return False
+                ' The safety copy is encrypted with m_CryptoKey and saved before the first write to
+                ' the device. If the save fails, the device is left untouched.
+                oBackupObject = CBackupDataFactory.CreateSystemBackupContainer(CConvertUtil.ConvertDeviceManagementInfo(m_DeviceManagementInfo), m_targetDevice, CBackupConst.EFunctionType.EOTHER)
+                AuthBackupResult = CBackupDataFactory.SaveWithCryptoTo(oBackupObject, AuthBackupFile, m_CryptoKey)
+                If AuthBackupResult = False Then
+                    LastError = ESDKLIBERROR.SAVE_BACKUP_ERROR
+                    AuthBackupFile = ""
+                    Return False
+                End If
             End If
 
             'BoxオーナーをPublicに変更
@@ -667,7 +676,9 @@ Public Class CAuthRestoreWriteSequence
 
             'Backup情報を削除
             '全てのバックアップ情報を再取得する為、一度削除
-            System.IO.File.Delete(AuthBackupFile)
+            If AuthBackupFlg Then
+                System.IO.File.Delete(AuthBackupFile)
+            End If
 
             ' The safety file is deleted only on this path, after every write succeeded. On any
             ' earlier failure it stays on disk and the Finally block records its name.
@@ -717,11 +728,15 @@ Public Class CAuthRestoreWriteSequence
 
             End If
 
-            ' Only this path returns True. An exception goes to the empty Catch, runs the Finally
-            ' block, and the function then returns its default value, False.
+            ' Only this path returns True. An exception goes to the Catch, which sets LastError
+            ' while the backup file exists, runs the Finally block, and the function then returns
+            ' its default value, False.
             Return True
 
         Catch ex As Exception
+            If LastError = ESDKLIBERROR.NO_ERROR AndAlso System.IO.File.Exists(AuthBackupFile) Then
+                LastError = ESDKLIBERROR.SET_AUTHSETTING
+            End If
 
         Finally
             ' Unlock, status check, logout and log close run on every path after the Try was
