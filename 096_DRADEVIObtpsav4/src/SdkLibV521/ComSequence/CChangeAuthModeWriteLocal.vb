@@ -78,6 +78,8 @@ Public Class CChangeAuthModeWriteLocal
 
         If m_targetDevice Is Nothing Then
             m_ExecuteResult = False
+            RaiseEvent TakEnd()
+            Exit Sub
         End If
 
         ' Copied before WriteDeviceInfo changes the target, so on failure Device returns the state
