@@ -91,6 +91,8 @@ Namespace SdkLibV521.ComSequence
 			RaiseEvent NextProgress(10)
 			If m_targetDevice Is Nothing Then
 				m_ExecuteResult = False
+				RaiseEvent TakEnd()
+				Exit Sub
 			End If
 			' On failure the caller receives this unchanged copy.
 			m_ResultDevice = m_targetDevice.Copy
@@ -166,6 +168,8 @@ Namespace SdkLibV521.ComSequence
 			'SDKのサポート機能にある情報を取得する
 			If Not GetDeviceInfo_SupportFunction() Then
 				LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+				Logout()
+				myLogger.Close()
 				Return False
 			End If
 
@@ -185,8 +189,10 @@ Namespace SdkLibV521.ComSequence
 				' A full audit log stops the sequence before anything is written.
 				If oAuditLogStatus = EAuditLogStatus.Full Then
 					Dim oMessageBox As New CMessageBox
-					progressResume()
+					progressSuspend()
 					CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+					progressResume()
+					LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
 					Return False
 				ElseIf oAuditLogStatus = EAuditLogStatus.NearFull Then
 					Dim oMessageBox As New CMessageBox
@@ -248,6 +254,7 @@ Namespace SdkLibV521.ComSequence
 				Dim _ret As Boolean = CBackupDataFactory.SaveWithCryptoTo(oContainer, Backupfilename, m_CryptoKey)
 				If _ret = False Then
 					LastError = ESDKLIBERROR.SAVE_BACKUP_ERROR
+					Backupfilename = ""
 					Return False
 				End If
 
@@ -533,11 +540,15 @@ Namespace SdkLibV521.ComSequence
 				Return True
 
 			Catch ex As Exception
+				If LastError = ESDKLIBERROR.NO_ERROR AndAlso System.IO.File.Exists(Backupfilename) Then
+					LastError = ESDKLIBERROR.SET_AUTHSETTING
+				End If
 				Return False
 			Finally
 				' Any Return inside the Try, and any exception, still reaches here. The lock is
 				' released, then status is read, then logout follows, in that order. Failures
-				' before the Try skip all of this, including the log footer.
+				' before the Try skip this block, including the log footer; a support-function
+				' failure logs out and closes the log itself.
 				Try
 					' 例外発生によってプログラム側で中断した時は異常終了
 					If (MyBase.LastError <> ESDKLIBERROR.NO_ERROR) Then
@@ -893,10 +904,10 @@ Namespace SdkLibV521.ComSequence
 				iStartNo = 30000
 			End If
 
-			For i As Integer = iStartNo To oUserInfoCollection.Count - 1
-				' Each user's number is its list position plus one, set in both the setting and
-				' the counter. For example, three users get "1", "2" and "3".
-				Dim AuthNo_Number As String = (i + 1).ToString()
+			For i As Integer = 0 To oUserInfoCollection.Count - 1
+				' Each user's number is the start number plus its list position plus one, set in
+				' both the setting and the counter. For example, three users get "1", "2" and "3".
+				Dim AuthNo_Number As String = (iStartNo + i + 1).ToString()
 				oUserInfoCollection(i).AuthUserSetting.AuthNo = AuthNo_Number
 				oUserInfoCollection(i).AuthCounter.AuthNo = AuthNo_Number
 				oUserInfoCollection(i).EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
