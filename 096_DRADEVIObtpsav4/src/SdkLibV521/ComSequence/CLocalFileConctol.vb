@@ -494,9 +494,12 @@ Namespace SdkLibV521.ComSequence
         ''' <returns></returns>
         ''' <remarks></remarks>
         Public Shared Function ImportLocalFile(ByVal _FileName As String, ByVal cryptoKey As String) As DataObjectV521.CDevice
-            ' There is no guard here. The file must decrypt to a container whose first MFP entry
+            ' Only a Nothing container is handled here. The file must decrypt to a container whose first MFP entry
             ' has IntegratedMfpData.
             Dim oBackupData As BackupV521.CCommonBackupContainer = BackupV521.CBackupDataFactory.LoadFromFileWithCrypto(_FileName, cryptoKey)
+            If oBackupData Is Nothing Then
+                Return Nothing
+            End If
             ' This returns the Device object held by the container, not a Copy.
             Return oBackupData.MfpDataList(0).IntegratedMfpData.Device
         End Function
