@@ -391,7 +391,7 @@ Namespace SdkLibV521.ComSequence
             ' This is sent as BiometricAuthDeviceType. Only the biometric branch replaces it, so
             ' card requests carry this default.
             UserAuthData = "Au101"
-            Dim attachFileName As String
+            Dim attachFileName As String = Nothing
             Dim bioAuthType As Integer
 
             Dim strAuthType As String = ""
@@ -592,6 +592,10 @@ Namespace SdkLibV521.ComSequence
                 ' This is set in Finally, so the caller gets the success count on the ack, fault
                 ' and exception paths alike.
                 executedCount = iCountSuccess
+                Try
+                    If attachFileName IsNot Nothing AndAlso File.Exists(attachFileName) Then File.Delete(attachFileName)
+                Catch exDel As Exception
+                End Try
             End Try
         End Function
 
@@ -622,7 +626,7 @@ Namespace SdkLibV521.ComSequence
 
             Dim sMimeSetting As CSMimeSetting
 
-            Dim attachFileName As String
+            Dim attachFileName As String = Nothing
             Dim requestXml As String
             Dim responseMessage As String
 
@@ -700,6 +704,10 @@ Namespace SdkLibV521.ComSequence
                 Return False
             Finally
                 sMimeSetting = Nothing
+                Try
+                    If attachFileName IsNot Nothing AndAlso File.Exists(attachFileName) Then File.Delete(attachFileName)
+                Catch exDel As Exception
+                End Try
             End Try
         End Function
 
