@@ -83,7 +83,7 @@ Namespace SdkLibV521.ComSequence
         Dim FaultDetail As String = ""        'エラー内容
         Dim status As String
         Dim strStatus2 As String
-        Dim attachFile As String
+        Dim attachFile As String = Nothing
         Dim xmlDoc As String
         Dim res As String
         Dim dSize As Integer
@@ -215,6 +215,13 @@ Namespace SdkLibV521.ComSequence
             log(MethodName, False, "Exception")
             Return False
         Finally
+            Try
+                If (System.IO.File.Exists(attachFile)) Then
+                    System.IO.File.Delete(attachFile)
+                End If
+            Catch ex As Exception
+
+            End Try
         End Try
     End Function
     ''' <summary>
@@ -224,7 +231,7 @@ Namespace SdkLibV521.ComSequence
     Public Function WriteProgramKeySmime(ByRef executedCount As Integer, Optional ByVal dProgressValue As Double = 0) As Boolean
         Dim MethodName As String = "WriteProgramKeySmime"       '自メソッド名
         Dim FaultDetail As String = ""        'エラー内容
-        Dim attachFile As String
+        Dim attachFile As String = Nothing
         Dim xmlDoc As String
         Dim res As String
         Dim dSize As Integer
@@ -338,6 +345,13 @@ Namespace SdkLibV521.ComSequence
             ' Set in Finally so the caller gets the number of certificates the device acknowledged
             ' even when the loop stops on a fault or an exception.
             executedCount = count
+            Try
+                If (System.IO.File.Exists(attachFile)) Then
+                    System.IO.File.Delete(attachFile)
+                End If
+            Catch ex As Exception
+
+            End Try
         End Try
     End Function
     ''' <summary>
