@@ -124,6 +124,7 @@ Namespace SdkLibV521.ComSequence
                 ' Any response that is not an acknowledgement counts as failure. m_Fault and
                 ' m_Response then describe this request.
                 If CMessageUtility.IsAck(res, m_MessageNamespace) Then
+                    count = _TrackInfoCollection.Count
                     log("SetPackageData", True, GetMessageResource("TrackSetting"))
                 Else
                     Me.m_Fault = CMessageUtility.GetFault(res, m_MessageNamespace)
@@ -134,6 +135,7 @@ Namespace SdkLibV521.ComSequence
 
                 Return True
             Catch ex As Exception
+                log("SetPackageData", False, "Exception")
                 Return False
             Finally
                 ' executedCount is assigned on every exit path, including a fault and an
@@ -609,6 +611,7 @@ Namespace SdkLibV521.ComSequence
                 myLogger.log(attachfile, "WriteAbbrByPackage_AttachmentFile", "")
 
                 If CMessageUtility.IsAck(res, m_MessageNamespace) Then
+                    sendCount = abbrList.Count
                     log("SetPackageData", True, GetMessageResource("Abbr"))
                 Else
                     Me.m_Fault = CMessageUtility.GetFault(res, m_MessageNamespace)
