@@ -25,7 +25,7 @@ Partial Public MustInherit Class CSdkSequence
     ''' <remarks></remarks>
     Public Function DeleteProgramKey(ByVal pgList As CProgramKeyCollection) As Boolean
         'If not support, return success
-        If Not isSupportAbbr() Then
+        If Not isSupportProgramKey() Then
             ' An unsupported device is reported as success without any request being sent.
             Return True
         End If
