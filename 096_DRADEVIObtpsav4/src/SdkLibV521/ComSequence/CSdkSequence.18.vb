@@ -45,7 +45,7 @@ Namespace SdkLibV521.ComSequence
             Try
                 myLogger.XmlLog("GetNetworkSetting_Ntp_In", reqParam)
                 ' Any exception from the request or the parse is caught below and becomes False.
-                ' No fault, log entry or LastError is recorded for it.
+                ' It is logged, but no fault or LastError is recorded for it.
                 Dim rtn As String = m_Req.Request("AppReqGetDeviceInfoDetail", appId, version, reqParam)
                 myLogger.XmlLog("GetNetworkSetting_Ntp_Out", rtn)
                 ' m_Response is overwritten before the ACK check, so after a NAK it holds the
@@ -66,6 +66,7 @@ Namespace SdkLibV521.ComSequence
             Catch ex As Exception
                 ' Callers cannot tell an exception from a NAK except by m_Fault, which is not
                 ' updated on this path.
+                myLogger.XmlLog("GetNetworkSetting_Ntp_Error", ex.ToString())
                 Return False
             End Try
 
@@ -99,6 +100,7 @@ Namespace SdkLibV521.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                myLogger.XmlLog("GetNetworkSetting_OpenApi_Error", ex.ToString())
                 Return False
             End Try
         End Function
@@ -130,6 +132,7 @@ Namespace SdkLibV521.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                myLogger.XmlLog("GetNetworkSetting_RawPort_Error", ex.ToString())
                 Return False
             End Try
         End Function
@@ -160,6 +163,7 @@ Namespace SdkLibV521.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                myLogger.XmlLog("GetNetworkSetting_Slp_Error", ex.ToString())
                 Return False
             End Try
 
@@ -191,6 +195,7 @@ Namespace SdkLibV521.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                myLogger.XmlLog("GetNetworkSetting_Smime_Error", ex.ToString())
                 Return False
             End Try
 
@@ -223,6 +228,7 @@ Namespace SdkLibV521.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                myLogger.XmlLog("GetNetworkSetting_Snmp_Error", ex.ToString())
                 Return False
             End Try
         End Function
@@ -255,6 +261,7 @@ Namespace SdkLibV521.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                myLogger.XmlLog("GetNetworkSetting_TcpipGeneral_Error", ex.ToString())
                 Return False
             End Try
 
@@ -289,6 +296,7 @@ Namespace SdkLibV521.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                myLogger.XmlLog("GetNetworkSetting_TcpSocket_Error", ex.ToString())
                 Return False
             End Try
         End Function
@@ -332,6 +340,7 @@ Namespace SdkLibV521.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                myLogger.XmlLog("GetDevicePermanentSetting_SingleSignOnService_Error", ex.ToString())
                 Return False
             End Try
         End Function
@@ -372,6 +381,7 @@ Namespace SdkLibV521.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                myLogger.XmlLog("GetDevicePermanentSetting_AndroidPanel_Error", ex.ToString())
                 Return False
             End Try
         End Function
@@ -403,6 +413,7 @@ Namespace SdkLibV521.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                myLogger.XmlLog("GetNetworkSetting_WebService_Error", ex.ToString())
                 Return False
             End Try
 
@@ -435,6 +446,7 @@ Namespace SdkLibV521.ComSequence
                 End If
                 Return True
             Catch ex As Exception
+                myLogger.XmlLog("GetNetworkSetting_WindowsNetwork_Error", ex.ToString())
                 Return False
             End Try
         End Function
