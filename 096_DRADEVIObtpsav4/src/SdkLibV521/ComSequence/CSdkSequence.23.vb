@@ -567,6 +567,7 @@ Namespace SdkLibV521.ComSequence
         Utility.CZipUtility.ExtractZip( _
         zipfilepath, _
         Me.m_DataFolder + "\Define\BrateRix\WSDL")
+        Return True
     End Function
 
     ''' <summary>
