@@ -107,6 +107,7 @@ Partial Public MustInherit Class CSdkSequence
             Else
                 ' The fault parsed from the response replaces any earlier value of m_Fault.
                 m_Fault = CMessageUtility.GetFault(responseString, m_MessageNamespace)
+                GetOpenApiError()
                 log("DeletePackageData", False, GetMessageResource("ProgramKey"))
                 Return False
             End If
