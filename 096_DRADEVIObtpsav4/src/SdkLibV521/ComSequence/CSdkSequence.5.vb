@@ -677,11 +677,12 @@ Namespace SdkLibV521.ComSequence
                             End If
 
                         Catch ex As Exception
+                            log("Get_SMIME", False)
                         Finally
 
-                            ' This runs on success, on Return False and after a swallowed
-                            ' exception, so a temporary file never outlives one entry. The empty
-                            ' Catch means a failure on one entry moves on to the next one.
+                            ' This runs on success, on Return False and after a logged
+                            ' exception, so a temporary file never outlives one entry. A failure
+                            ' on one entry is logged and the loop moves on to the next one.
                             If File.Exists(attachmentFilepath) Then
                                 File.Delete(attachmentFilepath)
                             End If
@@ -689,8 +690,8 @@ Namespace SdkLibV521.ComSequence
                         End Try
 
                     Next
-                    ' Success is logged even if individual entries threw inside the inner Try and
-                    ' were skipped.
+                    ' Success is logged even if individual entries threw inside the inner Try,
+                    ' were logged as failures and were skipped.
                     log("Get_SMIME", True)
                     abbr = Nothing
 
@@ -795,9 +796,9 @@ Namespace SdkLibV521.ComSequence
                             End If
 
                         Catch ex As Exception
-
+                            log("GetAbbrPhoto", False, CResourceUtility.GetResourceMessage("Photo"))
                         Finally
-                            ' This runs after success, after Return False and after a swallowed
+                            ' This runs after success, after Return False and after a logged
                             ' exception. A failing entry is skipped, and the loop continues.
                             If File.Exists(attachmentFilepath) Then
                                 File.Delete(attachmentFilepath)
@@ -908,6 +909,7 @@ Namespace SdkLibV521.ComSequence
                             End If
 
                         Catch ex As Exception
+                            log("GetProgramKeySmime", False, programkey.KeyNo)
                         Finally
 
                             ' Runs on every path out of the inner Try, so the temporary
