@@ -360,7 +360,8 @@ Namespace SdkLibV521.ComSequence
 
                 Return True
             Catch ex As Exception
-                ' An exception ends this write with False and no log entry.
+                ' An exception is logged as a failure before False is returned.
+                log("WriteNetworkBonjour", False)
                 Return False
             End Try
 
