@@ -378,7 +378,6 @@ Public Class CSuperRestoreSequence
                 If myDialogResult = DialogResult.Cancel Then
                     progressResume()
                     LastError = ESDKLIBERROR.USER_CANCEL
-                    RaiseEvent TaskEnd()
                     Exit Sub
                 Else
                     ' Any answer other than Cancel takes the settings entered in the dialog.
@@ -438,6 +437,7 @@ Public Class CSuperRestoreSequence
             If Not Me.Login() Then
 
                 '親画面のform上に表示
+                If frmAdminPasswordInputView IsNot Nothing Then m_Parent.Invoke(New MethodInvoker(AddressOf frmAdminPasswordInputView.Dispose))
                 frmAdminPasswordInputView = New DRADEVIO.bt.psa.v4.SdkLibV521.Gui.AdminPasswordInputView
                 myDialogResult = DialogResult.None
                 frmAdminPasswordInputView.DeviceManagementInfo = m_DeviceManagementInfo
@@ -448,7 +448,6 @@ Public Class CSuperRestoreSequence
                 If myDialogResult = DialogResult.Cancel Then
                     progressResume()
                     LastError = ESDKLIBERROR.USER_CANCEL
-                    RaiseEvent TaskEnd()
                     Exit Sub
                 Else
                     m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
@@ -459,7 +458,6 @@ Public Class CSuperRestoreSequence
                 If Not Me.Login() Then
                     LastError = ESDKLIBERROR.LOGIN
                     m_result = False
-                    RaiseEvent TaskEnd()
                     Exit Sub
                 End If
             End If
@@ -473,7 +471,6 @@ Public Class CSuperRestoreSequence
             If Not Me.GetDeviceInfo_SupportFunction() Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                 m_result = False
-                RaiseEvent TaskEnd()
                 Exit Sub
             End If
 
@@ -497,8 +494,10 @@ Public Class CSuperRestoreSequence
             ' only if the user answers Yes.
             If SuperRestoreAuditStatus = EAuditLogStatus.Full Then
                 Dim RMSuperRestoreError As DRADEVIO.bt.psa.v4.SdkLibV521.Gui.Utility.CMessageBox = New DRADEVIO.bt.psa.v4.SdkLibV521.Gui.Utility.CMessageBox()
-                progressResume()
+                progressSuspend()
                 RMSuperRestoreError.ShowError(m_Parent, "ERROR_LOG_FULL")
+                progressResume()
+                LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                 m_result = False
                 Exit Sub
             ElseIf SuperRestoreAuditStatus = EAuditLogStatus.NearFull Then
@@ -568,6 +567,8 @@ Public Class CSuperRestoreSequence
                     myLogger.Close()
                 Catch ex As Exception
                 End Try
+                If frmAdminPasswordInputView IsNot Nothing Then m_Parent.Invoke(New MethodInvoker(AddressOf frmAdminPasswordInputView.Dispose))
+                If frmCommunicationSetting IsNot Nothing Then m_Parent.Invoke(New MethodInvoker(AddressOf frmCommunicationSetting.Dispose))
             Catch ex As Exception
             Finally
                 ' Raised on every path, even when a cleanup step throws.
