@@ -140,28 +140,32 @@ Namespace SdkLibV521.Converter
                     Dim initUser As CUserInfo = _
                         device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(activeUser.AuthUserSetting.AuthNo))
 
-                    ' ICカード認証を外して比較
-                    beforeUser.AuthUserSetting.CardAuthData = ""
-                    ' Card, biometric and UserAuthData are blanked on both sides, so a change
-                    ' confined to them does not count. The entry added below is activeUser, which
-                    ' keeps its card data.
-                    initUser.AuthUserSetting.CardAuthData = ""
+                    If initUser IsNot Nothing Then
+                        initUser = initUser.Copy()
 
-                    beforeUser.AuthUserSetting.BiometricAuthData = ""
-                    initUser.AuthUserSetting.BiometricAuthData = ""
+                        ' ICカード認証を外して比較
+                        beforeUser.AuthUserSetting.CardAuthData = ""
+                        ' Card, biometric and UserAuthData are blanked on both sides, so a change
+                        ' confined to them does not count. The entry added below is activeUser, which
+                        ' keeps its card data.
+                        initUser.AuthUserSetting.CardAuthData = ""
 
-                    beforeUser.UserAuthData = Nothing
-                    initUser.UserAuthData = Nothing
-                    ' Both sides end with a fresh default CUserAuthData, so whatever they held
-                    ' there cannot make them differ.
-                    beforeUser.UserAuthData = New CUserAuthData()
-                    initUser.UserAuthData = New CUserAuthData()
+                        beforeUser.AuthUserSetting.BiometricAuthData = ""
+                        initUser.AuthUserSetting.BiometricAuthData = ""
 
-                    ' ICカード認証を除いて値に変更がある場合登録
-                    If initUser.Equals(beforeUser) Then
-                        ' Equal after blanking means only card or biometric data changed, so this
-                        ' list does not re-register the user.
-                        dataFlg = False
+                        beforeUser.UserAuthData = Nothing
+                        initUser.UserAuthData = Nothing
+                        ' Both sides end with a fresh default CUserAuthData, so whatever they held
+                        ' there cannot make them differ.
+                        beforeUser.UserAuthData = New CUserAuthData()
+                        initUser.UserAuthData = New CUserAuthData()
+
+                        ' ICカード認証を除いて値に変更がある場合登録
+                        If initUser.Equals(beforeUser) Then
+                            ' Equal after blanking means only card or biometric data changed, so this
+                            ' list does not re-register the user.
+                            dataFlg = False
+                        End If
                     End If
                 End If
 
@@ -220,7 +224,7 @@ Namespace SdkLibV521.Converter
                         ' Convert.ToInt32 throws FormatException if AuthNo is not numeric text.
                         orgUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(activeUser.AuthUserSetting.AuthNo))
 
-                        If Not activeUser.UserAuthData.AuthData.Equals(orgUser.UserAuthData.AuthData) Then
+                        If orgUser Is Nothing OrElse Not activeUser.UserAuthData.AuthData.Equals(orgUser.UserAuthData.AuthData) Then
 
                             registDevice.Add(activeUser.Copy())
                         End If
@@ -266,7 +270,7 @@ Namespace SdkLibV521.Converter
 
                         ' The user is listed only when a source entry with that AuthNo exists and
                         ' held card data.
-                        If orgUser IsNot Nothing AndAlso orgUser.UserAuthData IsNot Nothing AndAlso Not "".Equals(orgUser.UserAuthData.AuthData) Then
+                        If orgUser IsNot Nothing AndAlso orgUser.UserAuthData IsNot Nothing AndAlso Not String.IsNullOrEmpty(orgUser.UserAuthData.AuthData) Then
                             ' 削除対象に積む
                             deleteDevice.Add(activeUser)
                         End If
@@ -327,7 +331,7 @@ Namespace SdkLibV521.Converter
 
                         ' Only the first-area data of the source entry is compared, with a
                         ' case-sensitive String.Equals.
-                        If Not activeUser.UserAuthData.AuthData.Equals(orgUser.UserAuthData.AuthData) Then
+                        If orgUser Is Nothing OrElse Not activeUser.UserAuthData.AuthData.Equals(orgUser.UserAuthData.AuthData) Then
                             activeUser.UserAuthData.AuthDataArea = "FirstArea"
                             registDevice.Add(activeUser.Copy())
                         End If
@@ -355,7 +359,7 @@ secondArea:
                         orgUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(activeUser.AuthUserSetting.AuthNo))
 
                         ' The second area is compared only against AuthData2 of the source entry.
-                        If Not activeUser.UserAuthData.AuthData2.Equals(orgUser.UserAuthData.AuthData2) Then
+                        If orgUser Is Nothing OrElse Not activeUser.UserAuthData.AuthData2.Equals(orgUser.UserAuthData.AuthData2) Then
                             activeUser.UserAuthData.AuthDataArea = "SecondArea"
                             registDevice.Add(activeUser.Copy())
                         End If
@@ -401,7 +405,7 @@ secondArea:
 
                         ' A cleared first area is listed only when the source user had first-area
                         ' data.
-                        If orgUser IsNot Nothing AndAlso orgUser.UserAuthData IsNot Nothing AndAlso Not "".Equals(orgUser.UserAuthData.AuthData) Then
+                        If orgUser IsNot Nothing AndAlso orgUser.UserAuthData IsNot Nothing AndAlso Not String.IsNullOrEmpty(orgUser.UserAuthData.AuthData) Then
                             ' 削除対象に積む
                             activeUser.UserAuthData.AuthDataArea = "FirstArea"
                             deleteDevice.Add(activeUser.Copy())
@@ -423,7 +427,7 @@ secondArea:
                         Dim orgUser As CUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(activeUser.AuthUserSetting.AuthNo))
 
                         ' A cleared second area is listed only when the source user had AuthData2.
-                        If orgUser IsNot Nothing AndAlso orgUser.UserAuthData IsNot Nothing AndAlso Not "".Equals(orgUser.UserAuthData.AuthData2) Then
+                        If orgUser IsNot Nothing AndAlso orgUser.UserAuthData IsNot Nothing AndAlso Not String.IsNullOrEmpty(orgUser.UserAuthData.AuthData2) Then
                             ' 削除対象に積む
                             activeUser.UserAuthData.AuthDataArea = "SecondArea"
                             deleteDevice.Add(activeUser.Copy())
@@ -1393,19 +1397,23 @@ secondArea:
                     ' in the first loop only skipped such values.
                     beforeUser = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(activeUser.AuthUserSetting.AuthNo))
 
-                    afterUser.AuthUserSetting.CardAuthData = ""
-                    beforeUser.AuthUserSetting.CardAuthData = ""
-                    afterUser.AuthUserSetting.BiometricAuthData = ""
-                    beforeUser.AuthUserSetting.BiometricAuthData = ""
+                    If beforeUser IsNot Nothing Then
+                        beforeUser = beforeUser.Copy()
 
-                    '入れ替えるもの（念の為クローン生成）
-                    afterUser.UserAuthData = Nothing
-                    beforeUser.UserAuthData = Nothing
-                    afterUser.UserAuthData = New CUserAuthData()
-                    beforeUser.UserAuthData = New CUserAuthData()
+                        afterUser.AuthUserSetting.CardAuthData = ""
+                        beforeUser.AuthUserSetting.CardAuthData = ""
+                        afterUser.AuthUserSetting.BiometricAuthData = ""
+                        beforeUser.AuthUserSetting.BiometricAuthData = ""
 
-                    If beforeUser.Equals(afterUser) Then
-                        dataFlg = False
+                        '入れ替えるもの（念の為クローン生成）
+                        afterUser.UserAuthData = Nothing
+                        beforeUser.UserAuthData = Nothing
+                        afterUser.UserAuthData = New CUserAuthData()
+                        beforeUser.UserAuthData = New CUserAuthData()
+
+                        If beforeUser.Equals(afterUser) Then
+                            dataFlg = False
+                        End If
                     End If
                 End If
 
