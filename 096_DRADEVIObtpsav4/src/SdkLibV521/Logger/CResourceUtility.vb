@@ -422,7 +422,7 @@ Namespace SdkLibV521.Logger
             'パラメータチェック
             If baseNameSpace Is Nothing OrElse baseNameSpace.Equals("") Then
 
-                aString = DEFAULT_NAMESPACE & "Message." & _MessageId
+                aString = DEFAULT_NAMESPACE & _MessageId
 
             Else
 
