@@ -43,12 +43,13 @@ Namespace SdkLibV521.PublicInterface
         Public Sub Execute()
             ' ShowDialog blocks until the dialog closes, so LoadResult and LastError are
             ' meaningful only after Execute returns.
-            Dim loadProg As FCommonProgress = New FCommonProgress()
-            loadProg.ComExecutable = Me.m_ComExecutable
-            ' DoEvents lets pending messages, including other event handlers, run before the modal
-            ' dialog opens.
-            System.Windows.Forms.Application.DoEvents()
-            loadProg.ShowDialog()
+            Using loadProg As FCommonProgress = New FCommonProgress()
+                loadProg.ComExecutable = Me.m_ComExecutable
+                ' DoEvents lets pending messages, including other event handlers, run before the modal
+                ' dialog opens.
+                System.Windows.Forms.Application.DoEvents()
+                loadProg.ShowDialog()
+            End Using
         End Sub
 
         ' Summary:
