@@ -43,6 +43,7 @@ Namespace SdkLibV521.PublicInterface
             Application.DoEvents()
             ' When m_ParentForm is Nothing, WinForms makes the currently active window the owner.
             loadProg.ShowDialog(m_ParentForm)
+            loadProg.Dispose()
 
         End Sub
 
