@@ -44,6 +44,7 @@ Namespace SdkLibV521.PublicInterface
             Application.DoEvents()
             ' When m_ParentForm is Nothing, the active window becomes the owner.
             loadProg.ShowDialog(m_ParentForm)
+            loadProg.Dispose()
 
         End Sub
 
