@@ -699,7 +699,7 @@ Namespace Utility
         End Function
 
         Public Shared Function GetPermanentSettingScanMessage(ByVal Scan As DataObjectV521.Device.AdminSetting.Permanent.CScan, ByVal MessageNamespace As String) As String
-            ' There is no Try block, and none of the values are escaped.
+            ' There is no Try block, and only AnyString is escaped.
             Dim Message As New StringBuilder
             Message.Append("<Scan>")
 
@@ -729,7 +729,7 @@ Namespace Utility
             Message.Append(String.Format("<AddString>{0}</AddString>", Scan.ScanFileNameSetting.AddString))
             ' AnyString is sent only when AddString selects it.
             If Scan.ScanFileNameSetting.AddString.Equals("AnyString") Then
-                Message.Append(String.Format("<AnyString>{0}</AnyString>", Scan.ScanFileNameSetting.AnyString))
+                Message.Append(String.Format("<AnyString>{0}</AnyString>", ToSafeHtml(Scan.ScanFileNameSetting.AnyString)))
             End If
             Message.Append("</ScanFileNameSetting>")
 
