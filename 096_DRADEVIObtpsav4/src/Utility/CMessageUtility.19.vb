@@ -27,15 +27,16 @@ Namespace Utility
 
                 Dim list As System.Xml.XmlNodeList
                 list = xmlDoc.SelectNodes("//SecurityContextList/SecurityContext")
-                ' With no SecurityContext element, Item(0) is Nothing, the next access throws and
-                ' the method returns Nothing.
-                Dim parent As XmlNode = list.Item(0).ParentNode
-                Dim arraysize As System.Xml.XmlElement = xmlDoc.CreateElement("ArraySize")
-                arraysize.InnerText = list.Count.ToString
-                ' ArraySize goes in as the first child so the count precedes the entries it
-                ' describes. The count covers every match in the document, not only those under
-                ' this parent.
-                parent.InsertBefore(arraysize, parent.FirstChild)
+                ' ArraySize is added only when at least one SecurityContext element exists.
+                If list.Count > 0 Then
+                    Dim parent As XmlNode = list.Item(0).ParentNode
+                    Dim arraysize As System.Xml.XmlElement = xmlDoc.CreateElement("ArraySize")
+                    arraysize.InnerText = list.Count.ToString
+                    ' ArraySize goes in as the first child so the count precedes the entries it
+                    ' describes. The count covers every match in the document, not only those under
+                    ' this parent.
+                    parent.InsertBefore(arraysize, parent.FirstChild)
+                End If
 
                 ' The document's InnerXml is used here, so this fragment keeps its root element,
                 ' unlike the other builders in this region.
