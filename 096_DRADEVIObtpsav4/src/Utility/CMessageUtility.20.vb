@@ -53,9 +53,9 @@ Namespace Utility
 
 				' Enable is read without a null check, and it is the first value set. If it has no
 				' text, the exception is caught and the call returns False before anything is
-				' assigned. The path is not scoped to CertificateVerificationSetting, so the first
-				' Enable in the document is used.
-				DeviceNetworkSetting.CertificateVerification.Enable = xmlDoc.SelectSingleNode("//Enable/text()").Value
+				' assigned. The path is scoped to CertificateVerificationSetting, so only its own
+				' Enable is used.
+				DeviceNetworkSetting.CertificateVerification.Enable = xmlDoc.SelectSingleNode("//CertificateVerificationSetting/Enable/text()").Value
 
 
 				' Each optional value is assigned only when its text node exists. An absent
