@@ -39,12 +39,16 @@ Partial Public Class CMessageUtility
         ' With no resolver, LoadXml does not fetch external DTDs or entities that the message
         ' refers to.
         xmlDocument.XmlResolver = Nothing
-        ' A malformed message throws here. A message without a Pswc/Enable element throws on the
-        ' next step rather than returning False.
+        ' A malformed message throws here. A message without a Pswc/Enable element returns False
+        ' on the next step.
         xmlDocument.LoadXml(xmlMessage)
 
         '// Pswc
-        DeviceNetworkSetting.PswcEnable = xmlDocument.SelectSingleNode("//Pswc/Enable").InnerText
+        Dim pswcEnableNode As System.Xml.XmlNode = xmlDocument.SelectSingleNode("//Pswc/Enable")
+        If (pswcEnableNode Is Nothing) Then
+            Return False
+        End If
+        DeviceNetworkSetting.PswcEnable = pswcEnableNode.InnerText
         Dim ns As System.Xml.XmlNamespaceManager
         ns = New System.Xml.XmlNamespaceManager(xmlDocument.NameTable)
         ns.AddNamespace("m", MessageNamespace)
