@@ -67,7 +67,7 @@ Namespace TigrisToUnity.V1toV2.Auth
 
       ' 新しい分のみ調査
       With objUnityUserCollection
-        If intStartIndex < .Count - 1 Then
+        If intStartIndex <= .Count - 1 Then
           For i = intStartIndex To .Count - 1
             Select Case .Item(i).EditFlag
               Case DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.NotRegistered, DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
@@ -88,6 +88,7 @@ Namespace TigrisToUnity.V1toV2.Auth
             ' run does not pick it again.
             For Each objTigrisUser In objTigrisUserCollection
               If objTigrisUser.UserName <> "" Then
+                If intCollectionCount >= intChangeCount Then Exit For
                 ' 変換元・先が無効でないものだけ
                 ConvertItem(objTigrisUser, _
                       .Item(intInvalidIndex(intCollectionCount)))
