@@ -67,7 +67,7 @@ Namespace UnityToTigris.V1toV1.Auth
 
       ' 新しい分のみ調査する
       With objTigrisTrackCollection
-        If intStartIndex < .Count - 1 Then
+        If intStartIndex <= .Count - 1 Then
           For i = intStartIndex To .Count - 1
             Select Case .Item(i).EditFlag
               Case DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.ToBeAdded, DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.ToBeModified
@@ -90,6 +90,7 @@ Namespace UnityToTigris.V1toV1.Auth
               Select Case objUnityTrack.EditFlag
                 Case DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.New, DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.Undefined, DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.Modified
                   ' 追加・編集の場合のみ
+                  If intCollectionCount >= intChangeCount Then Exit For
                   ConvertItem(objUnityTrack, _
                         objTigrisTrackCollection.Item(intInvalidIndex(intCollectionCount)))
                   intCollectionCount += 1
