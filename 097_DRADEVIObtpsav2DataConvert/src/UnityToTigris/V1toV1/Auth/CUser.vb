@@ -79,9 +79,10 @@ Namespace UnityToTigris.V1toV1.Auth
                     For Each objUnityUser As PSAV1.User.Data.Info.UserInfo In objUnityUserCollection
                         ' 登録削除情報をチェック
                         Select Case objUnityUser.EditFlag
-                            ' Each converted user takes the next collected slot, so the free slots
-                            ' found must be at least as many as the users converted.
+                            ' Each converted user takes the next collected slot. Conversion stops
+                            ' once the free slots found are used up.
                             Case PSAV1.Common.CEnumDefine.EDirtyFlag.Add, PSAV1.Common.CEnumDefine.EDirtyFlag.None, PSAV1.Common.CEnumDefine.EDirtyFlag.Edit
+                                If intSourceIndex >= intTargetIndex Then Exit For
                                 'convert item
                                 ConvertItem(objUnityUser, objTigrisUserCollection.Item(aryTargetIndex(intSourceIndex)))
                                 ' This counts converted users, which is also the number of slots
