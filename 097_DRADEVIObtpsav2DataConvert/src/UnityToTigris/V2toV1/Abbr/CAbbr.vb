@@ -88,11 +88,14 @@ Public Class CAbbr
                     For Each objUnityAbbr As UnityAbbr.CAbbr In objUnityAbbrCollection
                         'edit item is exist
                         Select Case objUnityAbbr.EditFlag
-                            ' Each converted entry takes the next collected slot, so the free
-                            ' slots found must be at least as many as the entries converted.
+                            ' Each converted entry takes the next collected slot. Conversion
+                            ' stops once the free slots found are used up.
                             Case UnityCommon.CEnumDefine.EEditFlag.Appended, _
                                  UnityCommon.CEnumDefine.EEditFlag.Registered, _
                                  UnityCommon.CEnumDefine.EEditFlag.Modified
+                                If intSourceIndex >= intTargetIndex Then
+                                    Exit For
+                                End If
                                 'convert item
                                 ConvertItem(objUnityAbbr, _
                                             .Item(aryTargetIndex(intSourceIndex)), _
