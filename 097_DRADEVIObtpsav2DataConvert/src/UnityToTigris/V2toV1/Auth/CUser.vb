@@ -90,11 +90,13 @@ Public Class CUser
 
                 Next
 
-                ' Each converted user takes the next collected slot, so the free slots found must
-                ' be at least as many as the users converted.
+                ' Each converted user takes the next collected slot. Conversion stops once the
+                ' free slots found are used up.
                 If intTargetIndex > 0 Then
                     ' UnityToTigrisUserInfoへ変換
                     For Each objUnityUser As UnityUserAuth.CUserInfo In objUnityUserCollection
+
+                        If intSourceIndex >= intTargetIndex Then Exit For
 
                         ' 編集がある場合
                         Select Case objUnityUser.EditFlag
