@@ -69,6 +69,7 @@ Public Class CAbbr
                                 If objTigrisDeviceInfo.IsEnabledComModePhase2(SendModeToComMode(objUnityAbbr.SendConfiguration.AddressInfo.SendMode), False) = True Then
                                     ConvertItem(objUnityAbbr, objTigrisAbbrCollection.Item(intIdxArr(intCountC)), objTigrisDeviceInfo, blnFromDeviceImport)
                                     intCountC = intCountC + 1
+                                    If intCountC >= intCount Then Exit For
                                 End If
                             Case Else
                                 'NOP
