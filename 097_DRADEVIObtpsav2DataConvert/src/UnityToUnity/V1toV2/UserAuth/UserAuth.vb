@@ -174,10 +174,10 @@ Namespace UnityToUnity.V1toV2.UserAuth
                         .SetCounterValue("FullColor", objV1User.AuthCounter.PrintCounterInfo.FullColorCounter)
                         .SetCounterValue("BiColor", objV1User.AuthCounter.PrintCounterInfo.BiColorCounter)
                         .SetCounterValue("Total", objV1User.AuthCounter.PrintCounterInfo.TotalCounter)
-                        .SetCounterValue("BwLarge", objV1User.AuthCounter.CopyCounterInfo.LargeSizeCounterInfo.BwCounter)
-                        .SetCounterValue("FullColorLarge", objV1User.AuthCounter.CopyCounterInfo.LargeSizeCounterInfo.FullColorCounter)
-                        .SetCounterValue("BiColorLarge", objV1User.AuthCounter.CopyCounterInfo.LargeSizeCounterInfo.BiColorCounter)
-                        .SetCounterValue("TotalLarge", objV1User.AuthCounter.CopyCounterInfo.LargeSizeCounterInfo.TotalCounter)
+                        .SetCounterValue("BwLarge", objV1User.AuthCounter.PrintCounterInfo.LargeSizeCounterInfo.BwCounter)
+                        .SetCounterValue("FullColorLarge", objV1User.AuthCounter.PrintCounterInfo.LargeSizeCounterInfo.FullColorCounter)
+                        .SetCounterValue("BiColorLarge", objV1User.AuthCounter.PrintCounterInfo.LargeSizeCounterInfo.BiColorCounter)
+                        .SetCounterValue("TotalLarge", objV1User.AuthCounter.PrintCounterInfo.LargeSizeCounterInfo.TotalCounter)
                     End With
 
                 End With
@@ -312,10 +312,10 @@ Namespace UnityToUnity.V1toV2.UserAuth
                         .SetCounterValue("FullColor", objV1Track.TrackCounter.PrintCounterInfo.FullColorCounter)
                         .SetCounterValue("BiColor", objV1Track.TrackCounter.PrintCounterInfo.BiColorCounter)
                         .SetCounterValue("Total", objV1Track.TrackCounter.PrintCounterInfo.TotalCounter)
-                        .SetCounterValue("BwLarge", objV1Track.TrackCounter.CopyCounterInfo.LargeSizeCounterInfo.BwCounter)
-                        .SetCounterValue("FullColorLarge", objV1Track.TrackCounter.CopyCounterInfo.LargeSizeCounterInfo.FullColorCounter)
-                        .SetCounterValue("BiColorLarge", objV1Track.TrackCounter.CopyCounterInfo.LargeSizeCounterInfo.BiColorCounter)
-                        .SetCounterValue("TotalLarge", objV1Track.TrackCounter.CopyCounterInfo.LargeSizeCounterInfo.TotalCounter)
+                        .SetCounterValue("BwLarge", objV1Track.TrackCounter.PrintCounterInfo.LargeSizeCounterInfo.BwCounter)
+                        .SetCounterValue("FullColorLarge", objV1Track.TrackCounter.PrintCounterInfo.LargeSizeCounterInfo.FullColorCounter)
+                        .SetCounterValue("BiColorLarge", objV1Track.TrackCounter.PrintCounterInfo.LargeSizeCounterInfo.BiColorCounter)
+                        .SetCounterValue("TotalLarge", objV1Track.TrackCounter.PrintCounterInfo.LargeSizeCounterInfo.TotalCounter)
                     End With
 
                 End With
