@@ -59,12 +59,12 @@ Public Class CGroup
 
             .Entry = True
 
-            ' Update becomes Edit and Delete becomes None. Any other flag on the new Group stays
-            ' as constructed.
-            Select Case .EditFlag
-                Case CEnumDefine.EDirtyFlag.Update
+            ' A source flagged Modified becomes Edit and one flagged Deleted becomes None. Any
+            ' other source flag leaves the new Group's flag as constructed.
+            Select Case objV2GroupAbbr.EditFlag
+                Case bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
                     .EditFlag = CEnumDefine.EDirtyFlag.Edit
-                Case CEnumDefine.EDirtyFlag.Delete
+                Case bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
                     .EditFlag = CEnumDefine.EDirtyFlag.None
             End Select
             .GroupAbbrNo = objV2GroupAbbr.GroupAbbrNo
