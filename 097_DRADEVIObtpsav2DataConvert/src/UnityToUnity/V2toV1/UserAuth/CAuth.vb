@@ -57,7 +57,7 @@ Namespace UnityToUnity.V2toV1.UserAuth
                             .EnablePrint = objV2AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnablePrint
                             .EnableScan = objV2AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableScan
                             .EnableCopy = objV2AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                            .EnableFaxSend = objV2AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
+                            .EnableFaxSend = objV2AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
                             .EnableBox = objV2AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableBox
                         End With
                     End With
