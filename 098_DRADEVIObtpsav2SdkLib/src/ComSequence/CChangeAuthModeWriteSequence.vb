@@ -43,6 +43,8 @@ Namespace ComSequence
             RaiseEvent NextProgress(10)
             If (m_targetDevice Is Nothing) Then
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Return
             End If
 
             ' The caller reads the result through Device, so the outcome goes on a copy and never
@@ -92,7 +94,7 @@ Namespace ComSequence
             RaiseEvent NextProgress(20)
             myLogger.LogHeader(CResourceUtility.GetResourceMessage("Common.Function.ChangeAuthMode"))
             ' Failures in Connect, Login or GetSupportFunction return before the Try below, so no
-            ' unlock, logout, disconnect or log footer runs for them.
+            ' unlock runs for them; Login and GetSupportFunction failures close their own session.
             If Not Connect(m_DeviceManagementInfo) Then
                 LastError = ESDKLIBERROR.CONNECT
                 Return False
@@ -100,6 +102,9 @@ Namespace ComSequence
             RaiseEvent NextProgress(30)
             If Not Login(m_DeviceManagementInfo) Then
                 LastError = ESDKLIBERROR.LOGIN
+                DisConnect()
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
             'ログイン後 sleep時間
@@ -108,6 +113,10 @@ Namespace ComSequence
             End If
             If Not GetSupportFunction() Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()
+                DisConnect()
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
 
@@ -268,6 +277,7 @@ Namespace ComSequence
 
                 ' The backup is removed only after every write has succeeded.
                 File.Delete(strSuperBackupPath)
+                strSuperBackupPath = ""
 
                 bFlg = GetAuthData()
                 If bFlg = False Then
