@@ -38,6 +38,8 @@ Namespace ComSequence
 
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Exit Sub
             End If
             m_ResultDevice = m_targetDevice.Copy()
             m_LastError = ESDKLIBERROR.NO_ERROR
@@ -93,6 +95,9 @@ Namespace ComSequence
             RaiseEvent NextProgress(30)
             If Not Login(m_DeviceManagementInfo) Then
                 LastError = ESDKLIBERROR.LOGIN
+                DisConnect()
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
             'ログイン後に待機
@@ -104,6 +109,10 @@ Namespace ComSequence
             '------------------------------
             If Not GetSupportFunction() Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()
+                DisConnect()
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
             ' The Finally below runs for every Return inside this Try, and it unlocks, logs out
@@ -268,6 +277,7 @@ Namespace ComSequence
 
                 'バックアップファイル削除、スーパーバックアップは名前が変わるためファイル名で削除
                 File.Delete(sbackupFilePath)
+                sbackupFilePath = ""
 
                 '復元後の状態を再度取得(書き込み後の状態をストアする)
                 If Not GetAuthData() Then
