@@ -224,7 +224,7 @@ Public Class CDetailInfoLoadSequence
             End If
 
         Catch ex As Exception
-
+            m_ExecuteResult = False
         Finally
             RaiseEvent TaskEnd()
         End Try
@@ -340,6 +340,8 @@ Public Class CDetailInfoLoadSequence
 
                     Else
                         '	"Cancel"の場合  シーケンス中断...!
+                        frmSSLWarning.Dispose()
+                        frmSSLWarning = Nothing
 
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
