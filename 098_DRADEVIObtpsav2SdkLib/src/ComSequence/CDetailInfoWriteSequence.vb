@@ -96,7 +96,8 @@ Namespace ComSequence
 
             Catch ex As Exception
                 ' 例外発生はあり得る。
-                ' DoNothing(loggerで詳細は記録済み)
+                ' 実行結果を失敗とする
+                m_ExecuteResult = False
             Finally
                 ' Raised in Finally so listeners are notified even when an exception ends the run.
                 RaiseEvent TaskEnd()
@@ -607,6 +608,7 @@ Namespace ComSequence
             Dim _userInfo As CUserInfo
             For i As Integer = 0 To userList.Count - 1
                 _userInfo = userList(i)
+                __trackInfo = Nothing
                 ' Binaryでは [0]=削除前の部門名、[1]=削除後の部門IDのみ送信
                 ' [0]登録 or [1]変更させる為、[0]に入れる
                 If isGoodKey(_userInfo.AuthUserSetting.TrackName) Then
