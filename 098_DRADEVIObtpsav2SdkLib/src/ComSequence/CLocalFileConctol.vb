@@ -373,6 +373,9 @@ Public Class CLocalFileConctol
 
     Public Overloads Shared Function ImportLocalFile(_FileName As String, ByVal cryptoKey As String) As CDevice
         Dim Container = CBackupDataFactory.LoadFromFileWithCrypto(_FileName, cryptoKey)
+        If (Container Is Nothing) Then
+            Return Nothing
+        End If
 
         Return Container.MfpDataList(0).IntegratedMfpData.Device
     End Function
