@@ -474,7 +474,7 @@ Namespace ComSequence
             cResultInfo = New cSetUserAuthSettingOPData
 
             For i As Integer = 0 To _UserInfoCollection.Count - 1
-                Dim pTmpUser As DataObject.Device.UserAuth.CUserInfo = _UserInfoCollection.Item(i).Copy
+                Dim pTmpUser As DataObject.Device.UserAuth.CUserInfo = _UserInfoCollection.Item(i)
 
                 KBrm.CAuthConverter.UpdateUserAuthSettingToSdk(_UserInfoCollection.Item(i), cResist.UserAuthSetting)
 
@@ -540,7 +540,7 @@ Namespace ComSequence
             cResultInfo = New cSetUserAuthSettingOPData
 
             For i As Integer = 0 To _UserInfoCollection.Count - 1
-                Dim pTmpUser As DataObject.Device.UserAuth.CUserInfo = _UserInfoCollection.Item(i).Copy
+                Dim pTmpUser As DataObject.Device.UserAuth.CUserInfo = _UserInfoCollection.Item(i)
                 KBrm.CAuthConverter.UpdateUserAuthSettingToSdk(_UserInfoCollection.Item(i), cResist.UserAuthSetting)
                 'パスワードを上書きするかの属性を追加
                 cResist.UserAuthSetting.OverWritePassword = OverWritePassword
