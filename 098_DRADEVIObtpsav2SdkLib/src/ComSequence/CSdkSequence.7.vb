@@ -295,6 +295,8 @@ Partial Public Class CSdkSequence
             If backup_TrackInfo.TrackSetting.TrackID Is Nothing OrElse backup_TrackInfo.TrackSetting.TrackID.Equals("0") OrElse backup_TrackInfo.TrackSetting.TrackID.Equals("") Then
                 cuaipd.CreateCondition.Auto = True
                 cuaipd.TrackSetting.TrackID = 1
+            Else
+                cuaipd.CreateCondition.Auto = False
             End If
 
             myLogger.XmlLog("RegistTrackSetting_In", XmlSerializeToString(cuaipd))
