@@ -259,7 +259,7 @@ Namespace ComSequence
                     If myDialogResult = System.Windows.Forms.DialogResult.Cancel Then
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
-                        RaiseEvent TaskEnd()
+                        Exit Sub
 
                     Else
                         '機器管理情報をdeviceInfoから一時設定
@@ -363,7 +363,7 @@ Namespace ComSequence
                     If myDialogResult = System.Windows.Forms.DialogResult.Cancel Then
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
-                        RaiseEvent TaskEnd()
+                        Exit Sub
 
                     Else
                         '機器管理情報をdeviceInfoから一時設定
@@ -377,7 +377,7 @@ Namespace ComSequence
                     If Login(m_DeviceManagementInfo) = False Then
                         LastError = ESDKLIBERROR.LOGIN
                         m_result = False
-                        RaiseEvent TaskEnd()
+                        Exit Sub
                     End If
 
                 End If
@@ -389,7 +389,7 @@ Namespace ComSequence
                 If (GetSupportFunction()) = False Then
                     LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     m_result = False
-                    RaiseEvent TaskEnd()
+                    Exit Sub
                 End If
 
                 ' The lock is taken only after login and the support function query succeed;
