@@ -66,6 +66,8 @@ Namespace ExecutableTask
 
                     If m_targetDevice Is Nothing Then
                         m_ExecuteResult = False
+                        m_ResultDevice = Nothing
+                        Exit Sub
                     Else
                         m_ExecuteResult = True
                     End If
@@ -118,6 +120,7 @@ Namespace ExecutableTask
                 End If
 
             Catch ex As Exception
+                m_ExecuteResult = False
             Finally
                 RaiseEvent TaskEnd()
             End Try
@@ -148,6 +151,7 @@ Namespace ExecutableTask
                         If connectionSettedForm.ShowDialog(m_Parent) = DialogResult.Cancel Then
                             'キャンセルの場合、処理を中断する。
                             progressResume()
+                            connectionSettedForm.Dispose()
                             LastError = ESDKLIBERROR.USER_CANCEL
 
                             Return False
@@ -156,12 +160,16 @@ Namespace ExecutableTask
                         progressResume()
 
                         m_DeviceManagementInfo = connectionSettedForm.DeviceManagementInfoData
+                        connectionSettedForm.Dispose()
 
                         If Not Connect(m_DeviceManagementInfo) Then
                             LastError = ESDKLIBERROR.CONNECT
                             Return False
                         End If
 
+                    Else
+                        LastError = ESDKLIBERROR.CONNECT
+                        Return False
                     End If
 
                 End If
@@ -190,6 +198,7 @@ Namespace ExecutableTask
                         m_DeviceManagementInfo.OpenApiInfo.ConfirmedSsl = True
                     Else
                         progressResume()
+                        sslWarniyngForm.Dispose()
 
                         LastError = ESDKLIBERROR.USER_CANCEL
                         Return False
@@ -209,10 +218,12 @@ Namespace ExecutableTask
                     sslNoneForm.ModelName = m_DeviceManagementInfo.ModelName
                     If Not sslNoneForm.ShowDialog(m_Parent) = DialogResult.OK Then
                         progressResume()
+                        sslNoneForm.Dispose()
                         'cancel
                         LastError = ESDKLIBERROR.USER_CANCEL
                         Return False
                     End If
+                    sslNoneForm.Dispose()
 
                     progressResume()
                 End If
@@ -234,11 +245,13 @@ Namespace ExecutableTask
 
                             If inputView.ShowDialog(m_Parent) = DialogResult.Cancel Then
                                 progressResume()
+                                inputView.Dispose()
                                 '失敗
                                 LastError = ESDKLIBERROR.USER_CANCEL
                                 Return False
                             Else
                                 m_DeviceManagementInfo = inputView.DeviceManagementInfo
+                                inputView.Dispose()
                             End If
 
                             progressResume()
@@ -302,6 +315,7 @@ Namespace ExecutableTask
                 Return True
 
             Catch ex As Exception
+                m_ErrorCode = IExecutableTask.EErrorCode.EErrorCode_OTHER
             Finally
                 Try
                     RaiseEvent NextProgress(100)
