@@ -73,6 +73,7 @@ Namespace ExecutableTask
                 Exit Sub
             End If
 
+            Try
             If Not Login(_DeviceManagementInfo) Then
                 LastError = ESDKLIBERROR.LOGIN
                 m_ExecuteResult = False
@@ -88,7 +89,6 @@ Namespace ExecutableTask
                 Exit Sub
             End If
 
-            Try
                 ' Exit Sub inside this Try still runs the Finally block, so lock release, logout,
                 ' disconnect and TaskEnd follow every exit from here.
                 If Not EnterDeviceLock() Then
@@ -325,9 +325,8 @@ Namespace ExecutableTask
                         mailGroupAbbrNoList.Add(groupAbbr.GroupAbbrNo)
 
                     Else
-                        ' Skipped numbers are removed from groups only when the target lacks fax.
-                        ' Email numbers therefore stay in groups on a fax-capable target.
-                        If isNotSupportFax Then
+                        ' Skipped numbers, fax or email, are removed from every copied group.
+                        If mailAbbrNoList.Count > 0 Then
                             For jmail = 0 To mailAbbrNoList.Count - 1
                                 ' AbbrNoList holds strings, while mailAbbrNoList holds the raw
                                 ' AbbrNo values, so each value is converted before the lookup.
