@@ -76,7 +76,7 @@ Namespace ExecutableTask
                     ' 通信設定エラーの場合
                     GetLastOpenApiError()
                     ' Only a password mismatch opens the settings dialog. Other connect failures
-                    ' go on to the login attempts without a second connect.
+                    ' end with a CONNECT error.
                     If LastOapError_ErrorDetails.Equals(COapError.PasswordMismatch) Then
 
                         Dim fcs As New Gui.FCommunicationSetting
@@ -104,6 +104,9 @@ Namespace ExecutableTask
                             Return False
                         End If
 
+                    Else
+                        Me.LastError = ESDKLIBERROR.CONNECT
+                        Return False
                     End If
 
                 End If
