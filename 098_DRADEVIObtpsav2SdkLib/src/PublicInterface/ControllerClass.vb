@@ -36,6 +36,7 @@ Namespace PublicInterface
             Windows.Forms.Application.DoEvents()
             ' ダイアログ起動
             frmProgress.ShowDialog()
+            frmProgress.Dispose()
         End Sub
 #End Region
 
@@ -152,6 +153,7 @@ Namespace PublicInterface
             Windows.Forms.Application.DoEvents()
             ' ダイアログ起動
             frmProgress.ShowDialog(m_ParentForm)
+            frmProgress.Dispose()
         End Sub
 #End Region
 
@@ -400,6 +402,7 @@ Namespace PublicInterface
             Windows.Forms.Application.DoEvents()
             ' ダイアログ起動
             frmProgress.ShowDialog(m_ParentForm)
+            frmProgress.Dispose()
         End Sub
 #End Region
 
