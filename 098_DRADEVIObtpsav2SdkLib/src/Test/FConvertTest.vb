@@ -178,7 +178,7 @@ Public Class FConvertTest
         Dim returnval As Integer
         Dim returnvalue As Integer
 
-        Dim sdkreturnvalue As Integer
+        Dim sdkreturnvalue As Boolean
 
         ' '本体接続系
         Dim sdkreturnparam As New OpenApiSDKv3.Outer.Struct.cConnectOPData
@@ -193,6 +193,9 @@ Public Class FConvertTest
 
         ' 処理実行
         sdkreturnvalue = m_sdk.Connect(sdkparam, sdkreturnparam, returnvalue)
+        If Not sdkreturnvalue Then
+            Return False
+        End If
 
         ' 本体ポート情報取得
         ' SSL通信を行う場合、ポート切り替え
