@@ -495,8 +495,9 @@ Namespace Address
                 "Language" _
             }
 
-            ' This changes the entry itself: after any call, AddressKind is "Public". That also
-            ' affects later Equals and Copy results.
+            ' The AddressKind column is written as "Public". The entry's own value is put back
+            ' after the record is built.
+            Dim savedAddressKind As String = AddressKind
             AddressKind = "Public"
 
             Dim propName As String
@@ -509,6 +510,8 @@ Namespace Address
                     StrBuild.Append(vbTab)
                 End If
             Next
+
+            AddressKind = savedAddressKind
 
             Return StrBuild.ToString
 
@@ -760,8 +763,8 @@ Namespace Address
 #End Region
 #Region "AddressKind　プロパティ"
         ''' <summary>
-        ''' The constructor and SetDefault set this to "Public", and GetPackageDataRecord forces it
-        ''' back to "Public".
+        ''' The constructor and SetDefault set this to "Public". GetPackageDataRecord writes
+        ''' "Public" in its record but keeps this value.
         ''' </summary>
         Public Property AddressKind() As String
             Get
