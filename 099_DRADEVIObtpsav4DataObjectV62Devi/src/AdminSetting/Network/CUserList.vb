@@ -127,16 +127,15 @@ Namespace AdminSetting.Network
 
         ''' <summary>いずれかのパスワード使用が設定されているかを返す</summary>
         Public Function IsSetPassword() As Boolean
-            ' Both a "ReadWrite" and a "ReadOnly" entry must exist. If either is missing, x is
-            ' Nothing and reading its flags throws NullReferenceException. Or evaluates both flags
+            ' A missing "ReadWrite" or "ReadOnly" entry is skipped. Or evaluates both flags
             ' rather than short-circuiting.
             Dim x As CSnmpUser = GetItemByAccessType("ReadWrite")
-            If x.IsEnableAuthPassword Or x.IsEnablePrivacyPassword Then
+            If x IsNot Nothing AndAlso (x.IsEnableAuthPassword Or x.IsEnablePrivacyPassword) Then
                 Return True
             End If
 
             x = GetItemByAccessType("ReadOnly")
-            If x.IsEnableAuthPassword Or x.IsEnablePrivacyPassword Then
+            If x IsNot Nothing AndAlso (x.IsEnableAuthPassword Or x.IsEnablePrivacyPassword) Then
                 Return True
             End If
 
