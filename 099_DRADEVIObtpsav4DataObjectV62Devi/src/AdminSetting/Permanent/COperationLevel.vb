@@ -269,11 +269,16 @@ Namespace AdminSetting.Permanent
         Dim objTmp As COperationLevel = objInfo
 
         If (Me.ProtectCopyProgramList.Equals(objTmp.ProtectCopyProgramList) = False) Then Return False
-        ' The lock fields here are compared through their Is properties, so "" and "False" count
-        ' as equal. Reading them also writes "False" into empty fields of both objects.
+        ' The lock fields here, except AddressLock, are compared through their Is properties, so
+        ' "" and "False" count as equal. Reading them also writes "False" into empty fields of
+        ' both objects. AddressLock's own mode values (Allow and the like) are compared as text.
         If (Me.IsMagnificationLock.Equals(objTmp.IsMagnificationLock) = False) Then Return False
         If (Me.IsOverlayLock.Equals(objTmp.IsOverlayLock) = False) Then Return False
-        If (Me.IsAddressLock.Equals(objTmp.IsAddressLock) = False) Then Return False
+        If IsAddressLockMode(Me.AddressLock) OrElse IsAddressLockMode(objTmp.AddressLock) Then
+            If (String.Equals(Me.AddressLock, objTmp.AddressLock) = False) Then Return False
+        ElseIf (Me.IsAddressLock.Equals(objTmp.IsAddressLock) = False) Then
+            Return False
+        End If
         If (Me.IsDeleteJobLock.Equals(objTmp.IsDeleteJobLock) = False) Then Return False
         If (Me.IsPriorityJobChangeLock.Equals(objTmp.IsPriorityJobChangeLock) = False) Then Return False
         ' Compared as raw text, ordinal and case-sensitive, so "on" differs from "On". A Nothing
@@ -290,6 +295,14 @@ Namespace AdminSetting.Permanent
         If (Me.ProgramFunctionByUser.Equals(objTmp.ProgramFunctionByUser) = False) Then Return False
         objTmp = Nothing
         Return True
+    End Function
+
+    ''' <summary>
+    ''' Address Lockが宣言済みの選択値(Allow等)かどうか
+    ''' </summary>
+    Private Shared Function IsAddressLockMode(ByVal value As String) As Boolean
+        Return AddressLock_Allow.Equals(value) OrElse AddressLock_FixedAdmin.Equals(value) _
+            OrElse AddressLock_PriorityUser.Equals(value)
     End Function
 
     ''' <summary>ジョブの優先実行（ロック状態）を取得／設定します．</summary>
