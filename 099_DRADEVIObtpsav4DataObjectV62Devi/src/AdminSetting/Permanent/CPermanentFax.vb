@@ -580,8 +580,8 @@ Namespace AdminSetting.Permanent
         ''' between this text and a Boolean.
         ''' </summary>
         Dim myEnable As String = "False"
-        Dim myCharSet As String = "CharSet_us_ascii"
-        Dim myMaxResolutionSetting As String = "MaxResolutionSetting_SuperFine"
+        Dim myCharSet As String = CharSet_us_ascii
+        Dim myMaxResolutionSetting As String = MaxResolutionSetting_SuperFine
         Dim myMdnDsn As New Parameter.CMdnDsn
         ''' <summary>
         ''' FileSize is kept and compared as text, so "0" and "00" count as different values in
