@@ -365,9 +365,9 @@ Namespace Box
         ''' <returns>複製された自クラス</returns>
         ''' <remarks></remarks>
         Public Function Copy() As CBoxInfo
-            ' EditFlag is not assigned below, so every clone starts NotRegistered. IsEntry,
-            ' IsEdited, IsError, IsExist and IsDeleted then all return False on it, whatever the
-            ' source held. ItemByBoxId, ItemByOwner, ItemByTrackID and the list Copy methods all
+            ' EditFlag is copied as well, so IsEntry, IsEdited, IsError, IsExist and IsDeleted
+            ' give the same result on the clone as on the source.
+            ' ItemByBoxId, ItemByOwner, ItemByTrackID and the list Copy methods all
             ' go through this. ComInf and CreateInf are cloned through their own Copy, and a
             ' Nothing in either throws here.
             Dim clone As CBoxInfo = New CBoxInfo
@@ -386,6 +386,7 @@ Namespace Box
                 .ServerName = Me.ServerName
                 .TrackID = Me.TrackID
                 .GenFormatAutoCnv = Me.GenFormatAutoCnv
+                .EditFlag = Me.EditFlag
             End With
             Return clone
         End Function
