@@ -52,14 +52,14 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectUtility
 				' path still has segments left.
 				If tmp Is Nothing Then
 					Return ""
-				ElseIf pi.PropertyType.Name.Equals("String") Then
+				ElseIf pi.PropertyType.Name.Equals("String") OrElse dotIndex = -1 Then
 					'プロパティの型がStringなら値を取得
 					Return System.Convert.ToString(tmp)
 				Else
 					'再帰的にデータオブジェクトから値を取得する
 					Dim sub_path As String = path.Substring(dotIndex + 1)
-					' With no dot, dotIndex + 1 is 0, so for a non-String property the child
-					' object is searched again for the same name.
+					' The last segment was handled above, so the child object is searched
+					' for the rest of the path.
 					Return GetValueByPath(tmp, sub_path)
 				End If
 			Catch e As Exception
