@@ -469,7 +469,7 @@ Namespace UserAuth
                             Case Else
                                 Return EAuthMode.ErrorMode
                         End Select
-                    Case "DeviceAndServer"
+                    Case "DeviceAndServer", "DeviceAndExtServer"
                         Select Case TrackMode.TrackType
                             Case "None"
                                 Return EAuthMode.DeviceServer
@@ -482,8 +482,6 @@ Namespace UserAuth
                         End Select
                     Case "MiddleServer"
                         Return EAuthMode.MiddleServer
-                        ' certification of extension server
-                    Case "DeviceAndExtServer"
                     Case Else
                         Return EAuthMode.ErrorMode
                 End Select
