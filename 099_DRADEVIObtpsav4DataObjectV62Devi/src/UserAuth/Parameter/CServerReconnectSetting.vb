@@ -108,7 +108,7 @@ Namespace UserAuth.Parameter
         '------------------------------------------------------
         ' 再接続(再接続)
         '------------------------------------------------------
-        Public Property IsServerReconnect() As Boolean
+        <XmlIgnore()> Public Property IsServerReconnect() As Boolean
                 Get
                     ' Only a value equal to "Interval", ignoring case, gives True. Nothing, empty
                     ' or any other text gives False without changing the field.
@@ -134,7 +134,7 @@ Namespace UserAuth.Parameter
         '------------------------------------------------------
         ' 再接続(自動ログイン)
         '------------------------------------------------------
-        Public Property IsServerLogin() As Boolean
+        <XmlIgnore()> Public Property IsServerLogin() As Boolean
                 Get
                     ' This is not simply the negation of IsServerReconnect. For Nothing, empty or
                     ' unknown text both getters return False, and only "NonInterval", ignoring
