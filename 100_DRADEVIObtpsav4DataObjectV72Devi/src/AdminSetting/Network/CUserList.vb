@@ -105,12 +105,12 @@ Namespace AdminSetting.Network
             ' The ReadWrite user is checked before the ReadOnly user. Or evaluates both of its
             ' operands, so both password flags are read.
             Dim objUser As Parameter.CSnmpUser = GetItemByAccessType("ReadWrite")
-            If objUser.IsEnableAuthPassword Or objUser.IsEnablePrivacyPassword Then
+            If objUser IsNot Nothing AndAlso (objUser.IsEnableAuthPassword Or objUser.IsEnablePrivacyPassword) Then
                 Return True
             End If
 
             objUser = GetItemByAccessType("ReadOnly")
-            If objUser.IsEnableAuthPassword Or objUser.IsEnablePrivacyPassword Then
+            If objUser IsNot Nothing AndAlso (objUser.IsEnableAuthPassword Or objUser.IsEnablePrivacyPassword) Then
                 Return True
             End If
 
