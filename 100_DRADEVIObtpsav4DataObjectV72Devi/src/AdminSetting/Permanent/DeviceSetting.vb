@@ -22,7 +22,7 @@ Namespace AdminSetting.Permanent
         Public Const FUNC_COMMON_OFF As String = "Off"     ' OFF
         ''' <summary>
         ''' These AddressLock values and the DirectEditAddressLock values below are text forms for
-        ''' the string properties. Nothing in this class checks a stored value against them.
+        ''' the string properties. IsAddressLock reads the AddressLock values.
         ''' </summary>
         Public Const AddressLock_Allow As String = "Allow"
         Public Const AddressLock_FixedAdmin As String = "FixedAdminAddr"
@@ -390,9 +390,14 @@ Namespace AdminSetting.Permanent
         Public Property IsAddressLock() As Boolean
             Get
                 ' Uses the same empty-to-"False" rewrite and CBool parsing as
-                ' IsPriorityJobChangeLock.
+                ' IsPriorityJobChangeLock. The AddressLock_ text values read as locked, except
+                ' AddressLock_Allow.
                 If Me.myAddressLock = vbNullString OrElse Me.myAddressLock.Length = 0 Then
                     Me.myAddressLock = CStr(False)
+                ElseIf Me.myAddressLock.Equals(AddressLock_Allow) Then
+                    Return False
+                ElseIf Me.myAddressLock.Equals(AddressLock_FixedAdmin) OrElse Me.myAddressLock.Equals(AddressLock_PriorityUser) Then
+                    Return True
                 End If
                 Return CBool(Me.myAddressLock)
             End Get
@@ -414,7 +419,7 @@ Namespace AdminSetting.Permanent
                 If Me.myAddressLock = vbNullString OrElse Me.myAddressLock.Length = 0 Then
                     Me.myAddressLock = CStr(False)
                 End If
-                Return Not CBool(Me.myAddressLock)
+                Return Not IsAddressLock
             End Get
             Set(ByVal value As Boolean)
                 Me.myAddressLock = CStr(Not value)
