@@ -328,8 +328,9 @@ Namespace UserAuth
 			objNewInfo.AuthDataSearch = Me.AuthDataSearch.Copy
 			objNewInfo.StrengthenAuthSetting = Me.StrengthenAuthSetting.Copy
 			objNewInfo.ServerEditFlag = Me.ServerEditFlag
-            ' ServerDetailEditFlag and ServerDownEditFlag are not copied, so the copy starts both
-            ' at Registered. The other four edit flags carry over.
+            ' All six edit flags carry over.
+            objNewInfo.ServerDetailEditFlag = Me.ServerDetailEditFlag
+            objNewInfo.ServerDownEditFlag = Me.ServerDownEditFlag
             objNewInfo.ExtensionServerEditFlag = Me.ExtensionServerEditFlag
             objNewInfo.JobExecutionEditFlag = Me.JobExecutionEditFlag
             objNewInfo.ServerGroupSetting = Me.ServerGroupSetting.Copy
