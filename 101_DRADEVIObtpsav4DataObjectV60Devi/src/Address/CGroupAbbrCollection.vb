@@ -162,8 +162,10 @@ Namespace Address
             ' A missing or empty number never matches, so entries without a number are never
             ' reported as already present.
             If target.GroupAbbrNo.Equals("") Then Return False
+            Dim key As String = target.GroupAbbrNo.PadLeft(2, "0"c)
             For i As Integer = 0 To Me.Count - 1
-                If target.GroupAbbrNo.Equals(Me.Item(i).GroupAbbrNo) Then Return True
+                Dim no As String = Me.Item(i).GroupAbbrNo
+                If no IsNot Nothing AndAlso no <> "" AndAlso key.Equals(no.PadLeft(2, "0"c)) Then Return True
             Next i
             Return False
         End Function
