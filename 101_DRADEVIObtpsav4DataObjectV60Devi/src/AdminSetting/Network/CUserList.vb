@@ -124,8 +124,8 @@ Namespace AdminSetting.Network
                     Return _ItemCounter
                 End If
             Next
-            ' No match also returns 0, the same result as a match at index 0.
-            Return 0
+            ' No match returns -1, the same result as IndexOf.
+            Return -1
         End Function
 
         ''' <summary>認証パスワードの設定が有効か示す文字列を返す</summary>
