@@ -259,7 +259,11 @@ Namespace AdminSetting.Permanent
             If Me.IsOverlayLock.Equals(dest.IsOverlayLock) = False Then
                 Return False
             End If
-            If Me.IsAddressLock.Equals(dest.IsAddressLock) = False Then
+            If IsAddressLockMode(Me.AddressLock) OrElse IsAddressLockMode(dest.AddressLock) Then
+                If String.Equals(Me.AddressLock, dest.AddressLock) = False Then
+                    Return False
+                End If
+            ElseIf Me.IsAddressLock.Equals(dest.IsAddressLock) = False Then
                 Return False
             End If
             If Me.IsDeleteJobLock.Equals(dest.IsDeleteJobLock) = False Then
@@ -299,6 +303,14 @@ Namespace AdminSetting.Permanent
                 Return False
             End If
             Return True
+        End Function
+
+        ''' <summary>
+        ''' Address Lockが宣言済みの選択値(Allow等)かどうか
+        ''' </summary>
+        Private Shared Function IsAddressLockMode(ByVal value As String) As Boolean
+            Return AddressLock_Allow.Equals(value) OrElse AddressLock_FixedAdmin.Equals(value) _
+                OrElse AddressLock_PriorityUser.Equals(value)
         End Function
 
         ''' <summary>
