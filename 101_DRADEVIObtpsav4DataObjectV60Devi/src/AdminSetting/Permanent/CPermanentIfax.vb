@@ -13,8 +13,8 @@ Namespace AdminSetting.Permanent
         ''' ContentTypeAddition. IsEnable depends on that.
         ''' </summary>
         Private myEnable As String = "False"
-        Private myCharSet As String = "CharSet_us_ascii"
-        Private myMaxResolutionSetting As String = "MaxResolutionSetting_SuperFine"
+        Private myCharSet As String = CharSet_us_ascii
+        Private myMaxResolutionSetting As String = MaxResolutionSetting_SuperFine
         Private myMdnDsn As New CMdnDsn
         ''' <summary>
         ''' The size is kept as text and compared as text in Equals, so "0" and "00" count as
