@@ -146,7 +146,7 @@ Namespace V31toV613.UserAuth
                             End Select
                         End If
 
-                        '表示数20未満の時
+                        '表示数20以下の時
                         If ServerNo <= 20 Then
                             ' The For bound is inclusive, so slots run from ServerNo through 20.
                             ' Example: 5 domains give ServerNo 7, so 14 blank slots indexed 7 to
