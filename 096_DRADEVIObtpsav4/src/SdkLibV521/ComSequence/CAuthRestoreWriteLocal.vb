@@ -320,7 +320,7 @@ Namespace SdkLibV521.ComSequence
                     i_Auth.TrackCollection = i_Track.Copy()
                 End If
                 ' This releases only the local reference. The edited collections remain on
-                ' DeviceData.Authentication.
+                ' DeviceDataB02.Authentication.
                 i_Auth = Nothing
             End If
             '機能制限ライセンスを復元する場合
