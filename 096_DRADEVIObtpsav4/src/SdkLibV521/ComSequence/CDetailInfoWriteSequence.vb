@@ -62,8 +62,8 @@ Public Class CDetailInfoWriteSequence
     End Sub
 
     ''' <summary>
-    ''' Runs the whole write and then builds m_ResultDevice for the caller. TakEnd is raised on
-    ''' every path, even when an exception was swallowed.
+    ''' Runs the whole write and then builds m_ResultDevice for the caller. An exception ends it as
+    ''' a failure. TakEnd is raised on every path.
     ''' </summary>
     Public Sub Execute() Implements IComExecutable.Execute
         Try
@@ -102,7 +102,7 @@ Public Class CDetailInfoWriteSequence
 
                 End If
             Catch ex As Exception
-
+                m_ExecuteResult = False
             End Try
         Finally
             RaiseEvent TakEnd()
@@ -202,8 +202,10 @@ Public Class CDetailInfoWriteSequence
             If auditLogStatus = EAuditLogStatus.Full Then
                 ' A full log stops the write before anything is changed on the device.
                 Dim objMessageBox As New CMessageBox()
-                progressResume()
+                progressSuspend()
                 CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
+                progressResume()
+                Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
 
                 Return False
             End If
