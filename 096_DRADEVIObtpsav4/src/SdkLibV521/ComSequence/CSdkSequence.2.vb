@@ -85,15 +85,13 @@ Namespace SdkLibV521.ComSequence
                 Dim versionMinor As String
                 node = xdoc.SelectSingleNode("//ab:Configuration", nsmgr)
                 If node IsNot Nothing Then
-                    Dim nlist As XmlNodeList = node.SelectNodes("//ab:Configuration/ab:SupportVersionList/ab:SupportVersion", nsmgr)
+                    Dim nlist As XmlNodeList = node.SelectNodes("//ab:Configuration/ab:SupportVersionList/ab:SupportVersion/ab:OpenApiVersion/ab:ProtocolVersion", nsmgr)
                     For Each n As XmlNode In nlist
-                        ' The XPath starts with //, so it searches the whole document rather than
-                        ' n, and Item(i) picks the i-th match. That match belongs to the current
-                        ' SupportVersion only while every SupportVersion carries exactly one
-                        ' ProtocolVersion with one Major and one Minor.
-                        versionMajor = n.SelectNodes("//ab:SupportVersion/ab:OpenApiVersion/ab:ProtocolVersion/ab:Major/text()", nsmgr).Item(i).Value
+                        ' Each ProtocolVersion is read on its own, so Major and Minor come from
+                        ' the same entry. A missing element gives Nothing and matches no version.
+                        versionMajor = If(n.SelectSingleNode("ab:Major/text()", nsmgr) Is Nothing, Nothing, n.SelectSingleNode("ab:Major/text()", nsmgr).Value)
                         If "5".Equals(versionMajor) Then
-                            versionMinor = n.SelectNodes("//ab:SupportVersion/ab:OpenApiVersion/ab:ProtocolVersion/ab:Minor/text()", nsmgr).Item(i).Value
+                            versionMinor = If(n.SelectSingleNode("ab:Minor/text()", nsmgr) Is Nothing, Nothing, n.SelectSingleNode("ab:Minor/text()", nsmgr).Value)
                             ' Only 5.21 and 4.2 are accepted. The first matching entry in document
                             ' order wins, even if a later entry offers the other accepted version.
                             ' The chosen pair overwrites the Major and Minor read from
@@ -105,7 +103,7 @@ Namespace SdkLibV521.ComSequence
                                 Exit For
                             End If
                         ElseIf "4".Equals(versionMajor) Then
-                            versionMinor = n.SelectNodes("//ab:SupportVersion/ab:OpenApiVersion/ab:ProtocolVersion/ab:Minor/text()", nsmgr).Item(i).Value
+                            versionMinor = If(n.SelectSingleNode("ab:Minor/text()", nsmgr) Is Nothing, Nothing, n.SelectSingleNode("ab:Minor/text()", nsmgr).Value)
                             '  Major:4.2
                             If "2".Equals(versionMinor) Then
                                 chk = True
