@@ -591,8 +591,8 @@ Partial Public MustInherit Class CSdkSequence
                 If _authDataType.Equals("") OrElse _UserInfo.UserAuthData.AuthData Is Nothing Then
                     ' 一致するデータがない場合は対象外
 
-                    If (_UserInfo.UserAuthData.AuthData.Length > 0 AndAlso _UserInfo.UserAuthData.AuthData2 IsNot Nothing) OrElse _
-                        (_UserInfo.UserAuthData.AuthData2.Length > 0) Then
+                    If (_UserInfo.UserAuthData.AuthData IsNot Nothing AndAlso _UserInfo.UserAuthData.AuthData.Length > 0 AndAlso _UserInfo.UserAuthData.AuthData2 IsNot Nothing) OrElse _
+                        (_UserInfo.UserAuthData.AuthData2 IsNot Nothing AndAlso _UserInfo.UserAuthData.AuthData2.Length > 0) Then
                     Else
                         Continue For
                     End If
@@ -715,6 +715,13 @@ Partial Public MustInherit Class CSdkSequence
         Catch ex As Exception
             ' ログ出力
             log("SetUserAuthData", False, "Exception")
+
+            Try
+                If _AuthData IsNot Nothing AndAlso System.IO.File.Exists(_AuthData) Then
+                    System.IO.File.Delete(_AuthData)
+                End If
+            Catch
+            End Try
 
             ' 戻り値の設定
             _ret = False
