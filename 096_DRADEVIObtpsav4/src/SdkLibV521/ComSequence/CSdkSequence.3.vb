@@ -234,7 +234,7 @@ Namespace SdkLibV521.ComSequence
 			Dim TimeoutValue As Integer = 0
 			Dim MillisecondsTimeoutValue As Integer = 0
 
-			If (Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList Is Nothing) Then
+			If (Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList Is Nothing) OrElse Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList.Count = 0 Then
 
 				Return True
 
@@ -242,8 +242,8 @@ Namespace SdkLibV521.ComSequence
 
 			' The delete is sent only when the first entry has no icon registered.
 			' WriteOpenapiAppIcon_App uploads only when it has one, so for this list exactly one
-			' of the two sends a request. Only entry 0 is consulted, and an empty list is not
-			' guarded; this indexing runs before the Try.
+			' of the two sends a request. Only entry 0 is consulted, and an empty list counts as
+			' nothing to send; this indexing runs before the Try.
 			If Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList(0).IsIconRegistration Then
 
 				Return True
@@ -302,7 +302,7 @@ Namespace SdkLibV521.ComSequence
 			Dim FileSize As Integer = 15414
 
 			'Check if Setlocation Data exists
-			If (Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList Is Nothing) Then
+			If (Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList Is Nothing) OrElse Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList.Count = 0 Then
 
 				Return True
 
