@@ -631,8 +631,8 @@ Namespace SdkLibV521.ComSequence
 
             Dim messageTsi As String
             Dim msgProgressTsi As String = CResourceUtility.GetResourceMessage("WriteTsiSettingMsg")
-            ' This total is always the TsiList count. For example, 5 entries with the second one
-            ' changed gives a status text of the resource message followed by "2/5".
+            ' This total is the TsiList count, and the second list's own count below. For example,
+            ' 5 entries with the second one changed gives the resource message followed by "2/5".
             Dim msgProgressNum As String = "/" + CType(m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiList.Count(), String)
 
             Try
@@ -676,12 +676,11 @@ Namespace SdkLibV521.ComSequence
 
 
                 'Tsi(list2)設定 個別に設定する
+                msgProgressNum = "/" + CType(m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Count(), String)
                 For I = 0 To m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Count - 1
                     'OpenAPIは個別設定不可
                     If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList(I).Equals( _
                         m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList(I)) = False Then
-                        ' The total in msgProgressNum still comes from the first TsiList, not from
-                        ' this list.
                         RaiseEvent NowExcutingStatus(msgProgressTsi + CType(I + 1, String) + msgProgressNum)
                         messageTsi = CMessageUtility.GetTsi2SettingMessage( _
                                 m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList(I), m_MessageNamespace)
