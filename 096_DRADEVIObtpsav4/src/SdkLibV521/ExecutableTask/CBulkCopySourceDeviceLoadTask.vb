@@ -169,6 +169,7 @@ Namespace SdkLibV521.ExecutableTask
                 End If
 
             Catch ex As Exception
+                Me.m_ExecuteResult = False
             Finally
                 ' TaskEnd is raised on every path, including after a swallowed exception, so
                 ' callers must check ExecuteResult rather than assume success.
@@ -210,6 +211,7 @@ Namespace SdkLibV521.ExecutableTask
                         '接続でパスワードが間違っていた場合パスワード入力ダイアログを表示する
                         If cs.ShowDialog(m_Parent) = Windows.Forms.DialogResult.Cancel Then
                             Me.progressResume()
+                            cs.Dispose()
                             '入力キャンセル時タスク終了
                             Me.LastError = ESDKLIBERROR.USER_CANCEL 'ERRORID_SUCCESS
                             ' USER_CANCEL is mapped to its own error code, which keeps a cancel
@@ -220,6 +222,7 @@ Namespace SdkLibV521.ExecutableTask
                             ' The edited management info replaces the current one and is used for
                             ' the reconnect and for every later step.
                             m_DeviceManagementInfo = cs.DeviceManagementInfoData
+                            cs.Dispose()
                             If Me.Connect(Me.m_DeviceManagementInfo) = False Then
                                 '接続エラー発生時タスク終了
                                 LastError = ESDKLIBERROR.CONNECT ' ERRORID_CONNECT
@@ -254,6 +257,7 @@ Namespace SdkLibV521.ExecutableTask
                     Else
                         '入力キャンセル時タスク終了
                         Me.progressResume()
+                        ssl.Dispose()
                         Me.LastError = ESDKLIBERROR.USER_CANCEL 'ERRORID_SUCCESS
                         Return False
                     End If
@@ -274,9 +278,11 @@ Namespace SdkLibV521.ExecutableTask
                     If (ssl.ShowDialog(Me.m_Parent) <> Windows.Forms.DialogResult.OK) Then
                         '入力キャンセル時タスク終了
                         Me.progressResume()
+                        ssl.Dispose()
                         Me.LastError = ESDKLIBERROR.USER_CANCEL 'ERRORID_SUCCESS
                         Return False
                     End If
+                    ssl.Dispose()
                     Me.progressResume()
                 End If
 
@@ -302,12 +308,14 @@ Namespace SdkLibV521.ExecutableTask
                         If (input.ShowDialog(Me.m_Parent) = Windows.Forms.DialogResult.Cancel) Then
                             '入力キャンセル時タスク終了
                             Me.progressResume()
+                            input.Dispose()
                             Me.LastError = ESDKLIBERROR.USER_CANCEL 'ERRORID_SUCCESS
                             Return False
                         End If
                         ' The re-entered password is stored in the management info and used by the
                         ' second Login call.
                         m_DeviceManagementInfo = input.DeviceManagementInfo
+                        input.Dispose()
                         Me.progressResume()
                     End If
                 Next
@@ -396,6 +404,7 @@ Namespace SdkLibV521.ExecutableTask
                 Return True
 
             Catch ex As Exception
+                Me.m_ErrorCode = IExecutableTask.EErrorCode.OTHER_ERROR
             Finally
                 ' Logout and logger close run on every exit, including early returns and
                 ' exceptions, and even when login never succeeded.
