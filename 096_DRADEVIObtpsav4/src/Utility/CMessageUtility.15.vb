@@ -160,7 +160,7 @@ Partial Public Class CMessageUtility
             ' from oldScan.
             Return String.Empty
         Catch ex As Exception
-            'なにもしない
+            Throw
         Finally
             xmlDoc = Nothing
             xmlNodeList = Nothing
@@ -169,10 +169,8 @@ Partial Public Class CMessageUtility
             newElement = Nothing
             TmpScan = Nothing
         End Try
-        ' Reached only when the Try block throws. The exception is swallowed and TmpMessage is
-        ' returned as it stands: the full serialized document from above, or the wrapped and
-        ' renamed fragment if the failure came after it was built. Errors from LoadXml are raised
-        ' before the Try, so they reach the caller.
+        ' Not reached: every path in the Try returns, and an exception is passed on to the
+        ' caller, as errors from LoadXml before the Try also are.
         Return TmpMessage
     End Function
 
