@@ -68,11 +68,11 @@ Partial Public Class CMessageUtility
         Dim xmlNode As XmlNode
 
         Try
-            ' Ack means the reply has no SOAP-qualified Fault element anywhere; an unqualified
-            ' Fault does not count here, unlike in GetFault.
+            ' Ack means the reply has no Fault element anywhere, SOAP-qualified or unqualified,
+            ' as in GetFault.
             xmlNode = doc.SelectSingleNode("//env:Fault", nsmgr)
             If xmlNode Is Nothing Then
-                xmlNode = doc.SelectSingleNode("//env:Fault", nsmgr)
+                xmlNode = doc.SelectSingleNode("//Fault")
             End If
 
             If xmlNode Is Nothing Then
@@ -170,18 +170,18 @@ Partial Public Class CMessageUtility
             ' faultcode, ResultInfo, FaultRequest and ErrorDetails are required: if any is absent,
             ' .Value on Nothing throws and Nothing is returned. faultstring and ErrorDescription
             ' are optional and keep their defaults when absent.
-            fault.faultcode = doc.SelectSingleNode("//env:Fault/faultcode/text()", nsmgr).Value
-            If doc.SelectSingleNode("//env:Fault/faultstring/text()", nsmgr) IsNot Nothing Then
-                fault.faultstring = doc.SelectSingleNode("//env:Fault/faultstring/text()", nsmgr).Value
+            fault.faultcode = xmlNode.SelectSingleNode("faultcode/text()", nsmgr).Value
+            If xmlNode.SelectSingleNode("faultstring/text()", nsmgr) IsNot Nothing Then
+                fault.faultstring = xmlNode.SelectSingleNode("faultstring/text()", nsmgr).Value
             End If
 
             ' Only Result is qualified by the message namespace; the children of Fault and of
             ' Result are unqualified.
-            fault.detail.Result.ResultInfo = doc.SelectSingleNode("//env:Fault/detail/m:Result/ResultInfo/text()", nsmgr).Value
-            fault.detail.Result.FaultRequest = doc.SelectSingleNode("//env:Fault/detail/m:Result/FaultRequest/text()", nsmgr).Value
-            fault.detail.Result.ErrorDetails = doc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDetails/text()", nsmgr).Value
-            If doc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", nsmgr) IsNot Nothing Then
-                fault.detail.Result.ErrorDescription = doc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", nsmgr).Value
+            fault.detail.Result.ResultInfo = xmlNode.SelectSingleNode("detail/m:Result/ResultInfo/text()", nsmgr).Value
+            fault.detail.Result.FaultRequest = xmlNode.SelectSingleNode("detail/m:Result/FaultRequest/text()", nsmgr).Value
+            fault.detail.Result.ErrorDetails = xmlNode.SelectSingleNode("detail/m:Result/ErrorDetails/text()", nsmgr).Value
+            If xmlNode.SelectSingleNode("detail/m:Result/ErrorDescription/text()", nsmgr) IsNot Nothing Then
+                fault.detail.Result.ErrorDescription = xmlNode.SelectSingleNode("detail/m:Result/ErrorDescription/text()", nsmgr).Value
             End If
             Return fault
         Catch ex As Exception
