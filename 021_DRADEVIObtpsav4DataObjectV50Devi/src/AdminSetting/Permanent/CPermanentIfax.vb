@@ -15,8 +15,8 @@ Namespace AdminSetting.Permanent
         ''' "False" or numeric.
         ''' </summary>
         Private myEnable As String = "False"
-        Private myCharSet As String = "CharSet_us_ascii"
-        Private myMaxResolutionSetting As String = "MaxResolutionSetting_SuperFine"
+        Private myCharSet As String = CharSet_us_ascii
+        Private myMaxResolutionSetting As String = MaxResolutionSetting_SuperFine
         Private myMdnDsn As CMdnDsn = New CMdnDsn
         ''' <summary>
         ''' File size is kept as text. Nothing checks that it is numeric.
