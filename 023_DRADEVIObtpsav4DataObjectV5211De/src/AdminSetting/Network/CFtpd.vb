@@ -86,7 +86,7 @@ Public Class CFtpd
         Dim newObj As New CFtpd
         With newObj
             .Enable = Me.Enable
-            .FtpPrintPasswordChange = Me.FtpPrintPasswordChange
+            .FtpPrintPasswordChange = Me.FtpPrintPasswordChange.Copy()
             .PortCommandSecurity = Me.PortCommandSecurity
             .CommandProhibition = Me.CommandProhibition
         End With
