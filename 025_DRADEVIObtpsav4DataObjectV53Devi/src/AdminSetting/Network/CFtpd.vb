@@ -96,7 +96,7 @@ Namespace AdminSetting.Network
             Dim cloneInfo As New CFtpd
             With cloneInfo
                 .Enable = Me.Enable
-                .FtpPrintPasswordChange = Me.FtpPrintPasswordChange
+                .FtpPrintPasswordChange = Me.FtpPrintPasswordChange.Copy()
                 .PortCommandSecurity = Me.PortCommandSecurity
                 .CommandProhibition = Me.CommandProhibition
             End With

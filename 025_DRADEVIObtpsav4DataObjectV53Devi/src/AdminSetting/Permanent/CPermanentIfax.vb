@@ -130,8 +130,8 @@ Namespace AdminSetting.Permanent
         ''' </summary>
         Public Sub New()
             myEnable = "False"
-            myCharSet = "CharSet_us_ascii"
-            myMaxResolutionSetting = "MaxResolutionSetting_SuperFine"
+            myCharSet = CharSet_us_ascii
+            myMaxResolutionSetting = MaxResolutionSetting_SuperFine
 
             myMdnDsn = New CMdnDsn
             myFileSize = "0"
