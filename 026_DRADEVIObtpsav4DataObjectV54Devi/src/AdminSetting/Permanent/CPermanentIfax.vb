@@ -17,10 +17,10 @@ Namespace AdminSetting.Permanent
         Public Const CharSet_us_ascii As String = "us_ascii"
         Public Const CharSet_iso_2022_jp As String = "iso_2022_jp"
         Public Const CharSet_iso_8859_1 As String = "iso_8859_1"
-        Private myCharSet As String = "CharSet_us_ascii"
+        Private myCharSet As String = CharSet_us_ascii
         Public Const MaxResolutionSetting_SuperFine As String = "SuperFine"
         Public Const MaxResolutionSetting_UltraSuperFine As String = "UltraSuperFine"
-        Private myMaxResolutionSetting As String = "MaxResolutionSetting_SuperFine"
+        Private myMaxResolutionSetting As String = MaxResolutionSetting_SuperFine
         Private myMdnDsn As CMdnDsn
         ''' <summary>
         ''' The file size is kept as text, and "0" is its initial value.
