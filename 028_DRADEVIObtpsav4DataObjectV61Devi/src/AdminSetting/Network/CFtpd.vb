@@ -116,7 +116,7 @@ Public Class CFtpd
         Dim ntwFtpd As New CFtpd
         With ntwFtpd
             .Enable = Enable
-            .FtpPrintPasswordChange = FtpPrintPasswordChange
+            .FtpPrintPasswordChange = FtpPrintPasswordChange.Copy()
             .PortCommandSecurity = PortCommandSecurity
             .CommandProhibition = CommandProhibition
         End With

@@ -37,7 +37,7 @@ Namespace AdminSetting.Permanent
                 myCharSet = Value
             End Set
         End Property
-        Private myCharSet As String = "CharSet_us_ascii"
+        Private myCharSet As String = CharSet_us_ascii
 
         ''' <summary>文字コード定数</summary>
         Public Const CharSet_us_ascii As String = "us_ascii"
@@ -55,7 +55,7 @@ Namespace AdminSetting.Permanent
                 myMaxResolutionSetting = Value
             End Set
         End Property
-        Private myMaxResolutionSetting As String = "MaxResolutionSetting_SuperFine"
+        Private myMaxResolutionSetting As String = MaxResolutionSetting_SuperFine
 
         ''' <summary>最大解像度設定定数</summary>
         Public Const MaxResolutionSetting_SuperFine As String = "SuperFine"
