@@ -19,7 +19,7 @@ Namespace AdminSetting.Permanent
             End Set
         End Property
 
-        Private myCharSet As String = "CharSet_us_ascii"
+        Private myCharSet As String = CharSet_us_ascii
         Public Property CharSet() As String
             Get
                 Return myCharSet
@@ -29,7 +29,7 @@ Namespace AdminSetting.Permanent
             End Set
         End Property
 
-        Private myMaxResolutionSetting As String = "MaxResolutionSetting_SuperFine"
+        Private myMaxResolutionSetting As String = MaxResolutionSetting_SuperFine
         Public Property MaxResolutionSetting() As String
             Get
                 Return myMaxResolutionSetting
