@@ -29,7 +29,7 @@ Namespace AdminSetting.Permanent
         ''' CharSet属性値
         ''' </summary>
         ''' <history>create</history>
-        Private myCharSet As String = "CharSet_us_ascii"
+        Private myCharSet As String = CharSet_us_ascii
 
         ''' <summary>
         ''' us_ascii をあらわします
@@ -80,7 +80,7 @@ Namespace AdminSetting.Permanent
         ''' Machine Reception Resolution 値
         ''' </summary>
         ''' <history>create</history>
-        Private myMaxResolutionSetting As String = "MaxResolutionSetting_SuperFine"
+        Private myMaxResolutionSetting As String = MaxResolutionSetting_SuperFine
 
         ''' <summary>
         ''' Machine Reception Resolution 值、"SuperFine", "UltraSuperFine" のような値 <br/> 
