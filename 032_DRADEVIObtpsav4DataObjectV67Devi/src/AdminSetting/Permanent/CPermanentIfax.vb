@@ -11,8 +11,8 @@ Namespace AdminSetting.Permanent
 		''' converts it with CBool and CStr.
 		''' </summary>
 		Private myEnable As String = "False"
-		Private myCharSet As String = "CharSet_us_ascii"
-		Private myMaxResolutionSetting As String = "MaxResolutionSetting_SuperFine"
+		Private myCharSet As String = CharSet_us_ascii
+		Private myMaxResolutionSetting As String = MaxResolutionSetting_SuperFine
 		Private myMdnDsn As Parameter.CMdnDsn = New Parameter.CMdnDsn()
 		''' <summary>
 		''' FileSize is kept as text, so Equals compares it as a string. "0" and "00" count as
