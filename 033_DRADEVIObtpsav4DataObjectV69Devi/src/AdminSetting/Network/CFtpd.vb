@@ -107,7 +107,7 @@ Namespace AdminSetting.Network
             Dim mySample As New CFtpd
             With mySample
                 .Enable = Me.Enable
-                .FtpPrintPasswordChange = Me.FtpPrintPasswordChange
+                .FtpPrintPasswordChange = Me.FtpPrintPasswordChange.Copy()
                 .PortCommandSecurity = Me.PortCommandSecurity
                 .CommandProhibition = Me.CommandProhibition
             End With

@@ -107,8 +107,8 @@ Namespace AdminSetting.Permanent
             ' Must stay text that CBool accepts. Putting "On" or "Off" here would make IsEnable
             ' throw.
             myEnable = "False"
-            myCharSet = "CharSet_us_ascii"
-            myMaxResolutionSetting = "MaxResolutionSetting_SuperFine"
+            myCharSet = CharSet_us_ascii
+            myMaxResolutionSetting = MaxResolutionSetting_SuperFine
             myMdnDsn = New Parameter.CMdnDsn
             myFileSize = "0"
             myReport = New Parameter.CIfaxPermanentReport
