@@ -605,16 +605,17 @@ Namespace Utility
                 webSetting = CXmlSerializeUtility.GetSerializedXml(target.SingleSignOnService, GetType(CSingleSignOnService), MessageNamespace)
                 resultDocument.LoadXml(webSetting)
 
-                ' At least one SecurityContext is required. With none, the function returns
-                ' Nothing.
                 arraySizeList = resultDocument.SelectNodes("//SecurityContextList/SecurityContext")
-                '親要素の取得
-                parent = arraySizeList.Item(0).ParentNode
-                '子要素の作成
-                arraySize = resultDocument.CreateElement("ArraySize")
-                arraySize.InnerText = arraySizeList.Count.ToString
+                ' ArraySize is added only when at least one SecurityContext element exists.
+                If arraySizeList.Count > 0 Then
+                    '親要素の取得
+                    parent = arraySizeList.Item(0).ParentNode
+                    '子要素の作成
+                    arraySize = resultDocument.CreateElement("ArraySize")
+                    arraySize.InnerText = arraySizeList.Count.ToString
 
-                parent.InsertBefore(arraySize, parent.FirstChild)
+                    parent.InsertBefore(arraySize, parent.FirstChild)
+                End If
 
                 webSetting = resultDocument.InnerXml
 

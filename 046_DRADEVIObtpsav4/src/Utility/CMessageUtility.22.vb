@@ -447,9 +447,9 @@ Partial Public Class CMessageUtility
                 Return False
             End If
 
-            ' This takes the first Enable anywhere in the document. If there is none, this returns
-            ' False with nothing assigned.
-            DeviceNetworkSetting.CertificateVerification.Enable = xmlDoc.SelectSingleNode("//Enable/text()").Value
+            ' This takes the Enable of CertificateVerificationSetting. If there is none, this
+            ' returns False with nothing assigned.
+            DeviceNetworkSetting.CertificateVerification.Enable = xmlDoc.SelectSingleNode("//CertificateVerificationSetting/Enable/text()").Value
 
             If (Not xmlDoc.SelectSingleNode("//CertificateVerificationSetting/TimeOut/text()") Is Nothing) Then
                 DeviceNetworkSetting.CertificateVerification.TimeOut = isNullStr((xmlDoc.SelectSingleNode("//CertificateVerificationSetting/TimeOut/text()")))

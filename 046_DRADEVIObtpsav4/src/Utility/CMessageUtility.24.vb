@@ -485,17 +485,20 @@ Namespace Utility
         End Function
 
         ''' <summary>
-        ''' There is no Try here, so malformed XML, a missing Pswc/Enable element, or a
-        ''' deserialization error throws to the caller.
+        ''' There is no Try here, so malformed XML or a deserialization error throws to the
+        ''' caller. A missing Pswc/Enable element returns False.
         ''' </summary>
         Public Shared Function SetDeviceNetworkSetting_AndroidPanel(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef DeviceNetworkSetting As CDeviceNetworkSetting) As Boolean
             Dim xmlDoc As New XmlDocument
             xmlDoc.XmlResolver = Nothing
             xmlDoc.LoadXml(xmlMessage)
 
-            ' Pswc/Enable is required. If it is absent, SelectSingleNode returns Nothing and
-            ' InnerText throws.
-            DeviceNetworkSetting.PswcEnable = xmlDoc.SelectSingleNode("//Pswc/Enable").InnerText
+            ' Without Pswc/Enable, False is returned.
+            Dim pswcEnableNode As System.Xml.XmlNode = xmlDoc.SelectSingleNode("//Pswc/Enable")
+            If (pswcEnableNode Is Nothing) Then
+                Return False
+            End If
+            DeviceNetworkSetting.PswcEnable = pswcEnableNode.InnerText
 
             Dim nsmgr As XmlNamespaceManager = New XmlNamespaceManager(xmlDoc.NameTable)
             nsmgr.AddNamespace("m", MessageNamespace)

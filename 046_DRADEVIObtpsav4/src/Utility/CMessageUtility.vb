@@ -168,19 +168,18 @@ Namespace Utility
                 End If
                 ' faultcode, ResultInfo, FaultRequest and ErrorDetails are required. If one is
                 ' missing, .Value throws and the catch turns the whole result into Nothing. These
-                ' paths also need env:Fault in the SOAP namespace and a Result element in
-                ' MessageNamespace. A fault found only by the unqualified fallback therefore also
-                ' ends as Nothing.
-                fault.faultcode = doc.SelectSingleNode("//env:Fault/faultcode/text()", nsManager).Value
+                ' paths are read from the Fault found and need a Result element in
+                ' MessageNamespace.
+                fault.faultcode = faultNode.SelectSingleNode("faultcode/text()", nsManager).Value
                 ' faultstring and ErrorDescription are optional and stay unset when absent.
-                If doc.SelectSingleNode("//env:Fault/faultstring/text()", nsManager) IsNot Nothing Then
-                    fault.faultstring = doc.SelectSingleNode("//env:Fault/faultstring/text()", nsManager).Value
+                If faultNode.SelectSingleNode("faultstring/text()", nsManager) IsNot Nothing Then
+                    fault.faultstring = faultNode.SelectSingleNode("faultstring/text()", nsManager).Value
                 End If
-                fault.detail.Result.ResultInfo = doc.SelectSingleNode("//env:Fault/detail/m:Result/ResultInfo/text()", nsManager).Value
-                fault.detail.Result.FaultRequest = doc.SelectSingleNode("//env:Fault/detail/m:Result/FaultRequest/text()", nsManager).Value
-                fault.detail.Result.ErrorDetails = doc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDetails/text()", nsManager).Value
-                If doc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", nsManager) IsNot Nothing Then
-                    fault.detail.Result.ErrorDescription = doc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", nsManager).Value
+                fault.detail.Result.ResultInfo = faultNode.SelectSingleNode("detail/m:Result/ResultInfo/text()", nsManager).Value
+                fault.detail.Result.FaultRequest = faultNode.SelectSingleNode("detail/m:Result/FaultRequest/text()", nsManager).Value
+                fault.detail.Result.ErrorDetails = faultNode.SelectSingleNode("detail/m:Result/ErrorDetails/text()", nsManager).Value
+                If faultNode.SelectSingleNode("detail/m:Result/ErrorDescription/text()", nsManager) IsNot Nothing Then
+                    fault.detail.Result.ErrorDescription = faultNode.SelectSingleNode("detail/m:Result/ErrorDescription/text()", nsManager).Value
                 End If
                 Return fault
             Catch ex As Exception

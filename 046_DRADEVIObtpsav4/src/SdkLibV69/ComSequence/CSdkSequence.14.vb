@@ -642,9 +642,9 @@ Namespace SdkLibV69.ComSequence
 
 #Region "DeleteProgramKey"
         Public Function DeleteProgramKey(ByVal pgList As Device.Address.CProgramKeyCollection, ByRef bActiveJobChk As Boolean) As Boolean
-            ' Program keys are deleted only when isSupportAbbr is True, the same condition the
-            ' abbreviation methods use.
-            If isSupportAbbr() = False Then
+            ' Program keys are deleted only when isSupportProgramKey is True, the same condition
+            ' DeleteProgramKeyAll uses.
+            If isSupportProgramKey() = False Then
                 Return True
             End If
 

@@ -492,6 +492,7 @@ Partial Public MustInherit Class CSdkSequence
                 log("DeletePackageData", True, (Me.GetMessageResource("ProgramKey")))
             Else
                 m_Fault = CMessageUtility.GetFault(response, m_MessageNamespace)
+                GetOpenApiError()
                 log("DeletePackageData", False, (Me.GetMessageResource("ProgramKey")))
                 Return False
             End If
