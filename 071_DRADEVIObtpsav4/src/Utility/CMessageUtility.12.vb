@@ -459,6 +459,7 @@ Namespace Utility
                     Return strXML
                 End If
             Catch ex As Exception
+                Throw
             Finally
                 searchDoc = Nothing
                 nodes = Nothing
@@ -468,8 +469,7 @@ Namespace Utility
                 abbrScan = Nothing
             End Try
 
-            ' This is reached only when the Try block throws, and strXML then holds whatever it
-            ' was last assigned.
+            ' An exception in the Try block is passed on to the caller.
             Return strXML
 
         End Function

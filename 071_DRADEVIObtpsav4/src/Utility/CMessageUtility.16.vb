@@ -195,9 +195,9 @@ Namespace Utility
                     Return False
                 End If
 
-                ' As in the 802.1X reader, //Enable/text() takes the first Enable element in the
-                ' document, and a missing one ends in the Catch with False.
-                DeviceNetworkSetting.CertificateVerification.Enable = xmlDoc.SelectSingleNode("//Enable/text()").Value
+                ' Enable is read under CertificateVerificationSetting, and a missing one ends in
+                ' the Catch with False.
+                DeviceNetworkSetting.CertificateVerification.Enable = xmlDoc.SelectSingleNode("//CertificateVerificationSetting/Enable/text()").Value
                 ' An absent child keeps the caller's existing value. CertificateVerification and
                 ' its Proxy object must be non-Nothing for these assignments to succeed.
                 If xmlDoc.SelectSingleNode("//CertificateVerificationSetting/TimeOut/text()") IsNot Nothing Then

@@ -85,11 +85,11 @@ Namespace Utility
 
             Dim node As System.Xml.XmlNode = Nothing
             Try
-                ' True only when no SOAP 1.1 Fault element exists anywhere in the reply. An
+                ' True only when no Fault element, SOAP 1.1 or unqualified, exists in the reply. An
                 ' exception inside the Try falls through to End Function and yields False.
                 node = xmldoc.SelectSingleNode("//env:Fault", nsMgr)
                 If node Is Nothing Then
-                    node = xmldoc.SelectSingleNode("//env:Fault", nsMgr)
+                    node = xmldoc.SelectSingleNode("//Fault")
                 End If
                 If node Is Nothing Then
                     Return True
@@ -189,22 +189,22 @@ Namespace Utility
                 ' faultcode, ResultInfo, FaultRequest and ErrorDetails are required. If any is
                 ' missing, the dereference throws and the catch returns Nothing, the same result
                 ' as when no fault exists.
-                _fault.faultcode = xmldoc.SelectSingleNode("//env:Fault/faultcode/text()", nsMgr).Value
+                _fault.faultcode = node.SelectSingleNode("faultcode/text()", nsMgr).Value
 
                 ' faultstring and ErrorDescription are optional and keep the CFault default when
                 ' absent.
-                If xmldoc.SelectSingleNode("//env:Fault/faultstring/text()", nsMgr) IsNot Nothing Then
-                    _fault.faultstring = xmldoc.SelectSingleNode("//env:Fault/faultstring/text()", nsMgr).Value
+                If node.SelectSingleNode("faultstring/text()", nsMgr) IsNot Nothing Then
+                    _fault.faultstring = node.SelectSingleNode("faultstring/text()", nsMgr).Value
                 End If
 
-                _fault.detail.Result.ResultInfo = xmldoc.SelectSingleNode("//env:Fault/detail/m:Result/ResultInfo/text()", nsMgr).Value
+                _fault.detail.Result.ResultInfo = node.SelectSingleNode("detail/m:Result/ResultInfo/text()", nsMgr).Value
 
-                _fault.detail.Result.FaultRequest = xmldoc.SelectSingleNode("//env:Fault/detail/m:Result/FaultRequest/text()", nsMgr).Value
+                _fault.detail.Result.FaultRequest = node.SelectSingleNode("detail/m:Result/FaultRequest/text()", nsMgr).Value
 
-                _fault.detail.Result.ErrorDetails = xmldoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDetails/text()", nsMgr).Value
+                _fault.detail.Result.ErrorDetails = node.SelectSingleNode("detail/m:Result/ErrorDetails/text()", nsMgr).Value
 
-                If xmldoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", nsMgr) IsNot Nothing Then
-                    _fault.detail.Result.ErrorDescription = xmldoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", nsMgr).Value
+                If node.SelectSingleNode("detail/m:Result/ErrorDescription/text()", nsMgr) IsNot Nothing Then
+                    _fault.detail.Result.ErrorDescription = node.SelectSingleNode("detail/m:Result/ErrorDescription/text()", nsMgr).Value
                 End If
 
                 Return _fault

@@ -417,9 +417,9 @@ Namespace SdkLibV422.ComSequence
 #Region "DeleteProgramKey"
         '2013/07/17 ADD Delete Program Step10
         Public Function DeleteProgramKey(ByVal pgList As CProgramKeyCollection) As Boolean
-            ' Gated by isSupportAbbr, while DeleteProgramKeyAll checks isSupportProgramKey.
+            ' Gated by isSupportProgramKey, as DeleteProgramKeyAll is.
             ' Deletes keys one at a time by KeyNo and stops at the first rejection.
-            If (Me.isSupportAbbr = False) Then
+            If (Me.isSupportProgramKey = False) Then
                 Return True
             End If
             Dim iTimeOut As Integer = 0

@@ -509,6 +509,7 @@ Namespace SdkLibV422.ComSequence
                     Me.log("DeletePackageData", True, GetMessageResource("ProgramKey"))
                 Else
                     Me.m_Fault = CMessageUtility.GetFault(response, m_MessageNamespace)
+                    Me.GetOpenApiError()
                     Me.log("DeletePackageData", False, GetMessageResource("ProgramKey"))
                     Return False
                 End If
