@@ -175,12 +175,13 @@ Namespace Utility
 
                 Dim nodelist As XmlNodeList = doc.SelectNodes("//SecurityContextList/SecurityContext")
 
-                ' At least one SecurityContext must be present. With none, the method ends in the
-                ' catch and returns Nothing.
-                Dim nodeparent As XmlNode = nodelist(0).ParentNode
-                Dim Nodelen As XmlElement = doc.CreateElement("ArraySize")
-                Nodelen.InnerText = nodelist.Count.ToString
-                nodeparent.InsertBefore(Nodelen, nodeparent.FirstChild)
+                ' ArraySize is added only when at least one SecurityContext element exists.
+                If nodelist.Count > 0 Then
+                    Dim nodeparent As XmlNode = nodelist(0).ParentNode
+                    Dim Nodelen As XmlElement = doc.CreateElement("ArraySize")
+                    Nodelen.InnerText = nodelist.Count.ToString
+                    nodeparent.InsertBefore(Nodelen, nodeparent.FirstChild)
+                End If
 
                 str = doc.InnerXml
 

@@ -179,7 +179,7 @@ Namespace Utility
 
                 ' Enable is required in the same way as in the 802.1X reader; a missing text node
                 ' ends in False.
-                DeviceNetworkSetting.CertificateVerification.Enable = xml.SelectSingleNode("//Enable/text()").Value
+                DeviceNetworkSetting.CertificateVerification.Enable = xml.SelectSingleNode("//CertificateVerificationSetting/Enable/text()").Value
 
                 ' 追加項目
                 If xml.SelectSingleNode("//CertificateVerificationSetting/TimeOut/text()") IsNot Nothing Then

@@ -218,9 +218,12 @@ Namespace Utility
             xmlDoc.XmlResolver = Nothing
             xmlDoc.LoadXml(xmlMessage)
 
-            ' The reply must contain Pswc/Enable, since this line reads it before AndroidPanel is
-            ' looked at.
-            DeviceNetworkSetting.PswcEnable = xmlDoc.SelectSingleNode("//Pswc/Enable").InnerText
+            ' A reply without Pswc/Enable returns False before AndroidPanel is looked at.
+            Dim pswcEnableNode As System.Xml.XmlNode = xmlDoc.SelectSingleNode("//Pswc/Enable")
+            If (pswcEnableNode Is Nothing) Then
+                Return False
+            End If
+            DeviceNetworkSetting.PswcEnable = pswcEnableNode.InnerText
 
             xmlNsMgr = New XmlNamespaceManager(xmlDoc.NameTable)
             xmlNsMgr.AddNamespace("m", MessageNamespace)

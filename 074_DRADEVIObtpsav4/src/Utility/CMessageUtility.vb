@@ -176,20 +176,19 @@ Partial Public Class CMessageUtility
                 Return Nothing
             Else
 
-                ' These reads use the env-prefixed path, so an unqualified Fault found above has
-                ' no faultcode here, throws, and ends in Nothing. faultcode, ResultInfo,
-                ' FaultRequest and ErrorDetails are required in the same way. faultstring and
-                ' ErrorDescription are optional.
-                warning.faultcode = m_XMLDoc.SelectSingleNode("//env:Fault/faultcode/text()", xPathNsMgr).Value
-                If m_XMLDoc.SelectSingleNode("//env:Fault/faultstring/text()", xPathNsMgr) IsNot Nothing Then
-                    warning.faultstring = m_XMLDoc.SelectSingleNode("//env:Fault/faultstring/text()", xPathNsMgr).Value
+                ' These reads are made from the Fault found above. faultcode, ResultInfo,
+                ' FaultRequest and ErrorDetails are required: a missing one throws and ends in
+                ' Nothing. faultstring and ErrorDescription are optional.
+                warning.faultcode = fault.SelectSingleNode("faultcode/text()", xPathNsMgr).Value
+                If fault.SelectSingleNode("faultstring/text()", xPathNsMgr) IsNot Nothing Then
+                    warning.faultstring = fault.SelectSingleNode("faultstring/text()", xPathNsMgr).Value
                 End If
                 ' Result must be in MessageNamespace, while its children must have no namespace.
-                warning.detail.Result.ResultInfo = m_XMLDoc.SelectSingleNode("//env:Fault/detail/m:Result/ResultInfo/text()", xPathNsMgr).Value
-                warning.detail.Result.FaultRequest = m_XMLDoc.SelectSingleNode("//env:Fault/detail/m:Result/FaultRequest/text()", xPathNsMgr).Value
-                warning.detail.Result.ErrorDetails = m_XMLDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDetails/text()", xPathNsMgr).Value
-                If m_XMLDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", xPathNsMgr) IsNot Nothing Then
-                    warning.detail.Result.ErrorDescription = m_XMLDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", xPathNsMgr).Value
+                warning.detail.Result.ResultInfo = fault.SelectSingleNode("detail/m:Result/ResultInfo/text()", xPathNsMgr).Value
+                warning.detail.Result.FaultRequest = fault.SelectSingleNode("detail/m:Result/FaultRequest/text()", xPathNsMgr).Value
+                warning.detail.Result.ErrorDetails = fault.SelectSingleNode("detail/m:Result/ErrorDetails/text()", xPathNsMgr).Value
+                If fault.SelectSingleNode("detail/m:Result/ErrorDescription/text()", xPathNsMgr) IsNot Nothing Then
+                    warning.detail.Result.ErrorDescription = fault.SelectSingleNode("detail/m:Result/ErrorDescription/text()", xPathNsMgr).Value
                 End If
 
                 Return warning

@@ -823,8 +823,7 @@ Namespace SdkLibV55.ComSequence
 
         ''' <summary>
         ''' AuthNo follows list position: index 0 gets "1", index 4 gets "5". For
-        ''' "DeviceAndExtServer", numbering starts at index 30000, so entries below it keep their
-        ''' AuthNo and index 30000 gets "30001". With 30000 or fewer users, nothing is renumbered.
+        ''' "DeviceAndExtServer", numbering starts after 30000, so index 0 gets "30001".
         ''' Every renumbered user is flagged ADD.
         ''' </summary>
         Private Sub renumberAuthNo(ByVal oUserInfoCollection As CUserInfoCollection, ByVal sAuthType As String)
@@ -832,8 +831,8 @@ Namespace SdkLibV55.ComSequence
             If sAuthType.Equals("DeviceAndExtServer") Then
                 iStartIndex = 30000
             End If
-            For i As Integer = iStartIndex To oUserInfoCollection.Count - 1
-                Dim newAuthNo As String = (i + 1).ToString
+            For i As Integer = 0 To oUserInfoCollection.Count - 1
+                Dim newAuthNo As String = (iStartIndex + i + 1).ToString
                 oUserInfoCollection.Item(i).AuthUserSetting.AuthNo = newAuthNo
                 oUserInfoCollection.Item(i).AuthCounter.AuthNo = newAuthNo
                 oUserInfoCollection.Item(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended

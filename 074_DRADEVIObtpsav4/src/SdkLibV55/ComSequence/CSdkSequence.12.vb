@@ -116,7 +116,7 @@ Namespace SdkLibV55.ComSequence
         ''' </summary>
         Public Function DeleteProgramKey(ByVal pgList As CProgramKeyCollection) As Boolean
 
-            If isSupportAbbr() = False Then Return True
+            If isSupportProgramKey() = False Then Return True
 
             Dim bApiExSts As Boolean = False
             Dim bApiExAsync As Boolean = True

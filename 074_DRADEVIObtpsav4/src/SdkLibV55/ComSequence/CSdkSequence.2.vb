@@ -88,20 +88,16 @@ Namespace SdkLibV55.ComSequence
                     Dim blockIndex As Integer = 0
                     Dim majorString As String
                     Dim minorString As String
-                    Dim nodeList As Xml.XmlNodeList = oComNode.SelectNodes("//ab:Configuration/ab:SupportVersionList/ab:SupportVersion", nsmgr)
+                    Dim nodeList As Xml.XmlNodeList = oComNode.SelectNodes("//ab:Configuration/ab:SupportVersionList/ab:SupportVersion/ab:OpenApiVersion/ab:ProtocolVersion", nsmgr)
                     For Each node As Xml.XmlNode In nodeList
-                        ' The XPath starts with "//", so SelectNodes searches the whole document
-                        ' rather than just this node. blockIndex picks the entry that lines up
-                        ' with the current SupportVersion. For example, on the third
-                        ' SupportVersion blockIndex is 2, and Item(2) is the third Major in the
-                        ' document. If an entry has no Major, Item returns Nothing, .Value throws,
-                        ' and the Catch below returns False.
-                        majorString = node.SelectNodes("//ab:SupportVersion/ab:OpenApiVersion/ab:ProtocolVersion/ab:Major/text()", nsmgr).Item(blockIndex).Value
+                        ' Each ProtocolVersion is read on its own, so Major and Minor come from
+                        ' the same entry. A missing element gives Nothing and matches no version.
+                        majorString = If(node.SelectSingleNode("ab:Major/text()", nsmgr) Is Nothing, Nothing, node.SelectSingleNode("ab:Major/text()", nsmgr).Value)
                         ' This is an exact string match, so "05" or " 5" is not treated as version
                         ' 5. The loop stops at the first 5.5 entry. An empty or absent
                         ' SupportVersionList leaves the flag False.
                         If "5".Equals(majorString) Then
-                            minorString = node.SelectNodes("//ab:SupportVersion/ab:OpenApiVersion/ab:ProtocolVersion/ab:Minor/text()", nsmgr).Item(blockIndex).Value
+                            minorString = If(node.SelectSingleNode("ab:Minor/text()", nsmgr) Is Nothing, Nothing, node.SelectSingleNode("ab:Minor/text()", nsmgr).Value)
                             If "5".Equals(minorString) Then
                                 isOapVersionValid = True
                                 ' The Major and Minor read from Configuration/Version above never

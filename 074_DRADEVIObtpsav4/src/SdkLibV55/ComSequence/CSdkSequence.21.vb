@@ -524,6 +524,7 @@ Namespace SdkLibV55.ComSequence
                 Else
                     'Get Fault
                     m_Fault = CMessageUtility.GetFault(result, m_MessageNamespace)
+                    GetOpenApiError()
                     log("DeletePackageData", False, GetMessageResource("ProgramKey"))
                     Return False
                 End If
