@@ -99,13 +99,12 @@ Namespace SdkLibV64s.ComSequence
                     Dim Numver64 As Integer = 0
                     Dim itemvalue64 As String
                     Dim descValue As String
-                    For Each Child As XmlNode In value.SelectNodes("//ab:Configuration/ab:SupportVersionList/ab:SupportVersion", nsmgr)
-                        ' The XPath starts with "//", so it searches the whole document rather
-                        ' than only Child. Numver64 picks the match at the same position as Child,
-                        ' so it must go up by exactly one per loop pass.
-                        itemvalue64 = Child.SelectNodes("//ab:SupportVersion/ab:OpenApiVersion/ab:ProtocolVersion/ab:Major/text()", nsmgr).Item(Numver64).Value
+                    For Each Child As XmlNode In value.SelectNodes("//ab:Configuration/ab:SupportVersionList/ab:SupportVersion/ab:OpenApiVersion/ab:ProtocolVersion", nsmgr)
+                        ' Each ProtocolVersion is read on its own, so Major and Minor come from
+                        ' the same entry. A missing element gives Nothing and matches no version.
+                        itemvalue64 = If(Child.SelectSingleNode("ab:Major/text()", nsmgr) Is Nothing, Nothing, Child.SelectSingleNode("ab:Major/text()", nsmgr).Value)
                         If ("6".Equals(itemvalue64)) Then
-                            descValue = Child.SelectNodes("//ab:SupportVersion/ab:OpenApiVersion/ab:ProtocolVersion/ab:Minor/text()", nsmgr).Item(Numver64).Value
+                            descValue = If(Child.SelectSingleNode("ab:Minor/text()", nsmgr) Is Nothing, Nothing, Child.SelectSingleNode("ab:Minor/text()", nsmgr).Value)
                             If ("4".Equals(descValue)) Then
                                 IsExistV64 = True
                                 m_OapVersion.Major = Convert.ToInt16("6")
