@@ -75,14 +75,14 @@ Namespace V40ToThm3Ph10.Abbr
                     'data exists with edit status
                     If intTigrisIndex > 0 Then
                         ' The n-th convertible source entry goes into the n-th collected slot.
-                        ' There must be at least as many slots as convertible entries, or the slot
-                        ' array index throws.
+                        ' The move stops once the collected slots are used up.
                         For Each objUnityAbbr As v40.Device.Address.CAbbr In objUnityAbbrCollection
                             Select Case objUnityAbbr.EditFlag
                                 Case v40.Device.Common.CEnumDefine.EEditFlag.Registered, v40.Device.Common.CEnumDefine.EEditFlag.Appended, v40.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The return value is discarded, so the record is changed only
                                     ' through the item passed in; unlike the BIN variant, nothing
                                     ' is written back.
+                                    If intIndex >= intTigrisIndex Then Exit For
                                     ConvertItem(objUnityAbbr, .Item(intTigrisIndexArr(intIndex)), objTigrisDeviceInfo, blnFromDeviceImport, eumSelectFaxType)
                                     intIndex += 1
                             End Select
@@ -129,6 +129,7 @@ Namespace V40ToThm3Ph10.Abbr
                                 Case v40.Device.Common.CEnumDefine.EEditFlag.Registered, v40.Device.Common.CEnumDefine.EEditFlag.Appended, v40.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The copy, not the slot's record, is converted, and the
                                     ' result is assigned back through Item.
+                                    If intIndex >= intTigrisIndex Then Exit For
                                     objAbbrInfo = .Item(intTigrisIndexArr(intIndex)).Copy()
                                     objAbbrInfo = ConvertItem(objUnityAbbr, objAbbrInfo, objTigrisDeviceInfo, blnFromDeviceImport, eumSelectFaxType)
                                     .Item(intTigrisIndexArr(intIndex)) = objAbbrInfo.Copy()

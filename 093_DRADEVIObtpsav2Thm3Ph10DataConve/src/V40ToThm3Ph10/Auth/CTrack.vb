@@ -59,11 +59,12 @@ Namespace V40ToThm3Ph10.Auth
                     Next
                     'data exists with edit status
                     If intTigrisIndex > 0 Then
-                        ' Pairs the n-th convertible entry with the n-th slot. There must be at
-                        ' least as many slots as convertible entries, or the index throws.
+                        ' Pairs the n-th convertible entry with the n-th slot, and stops once the
+                        ' slots are used up.
                         For Each objUnityTrack As Device.UserAuth.CTrackInfo In objUnityTrackCollection
                             Select Case objUnityTrack.EditFlag
                                 Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If intIndex >= intTigrisIndex Then Exit For
                                     ConvertItem(objUnityTrack, .Item(intTigrisIndexArr(intIndex)))
                                     intIndex += 1
                             End Select
