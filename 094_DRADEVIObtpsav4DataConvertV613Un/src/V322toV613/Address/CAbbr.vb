@@ -64,9 +64,9 @@ Namespace V322toV613.Address
 
             With destList
 
-                ' Example: with 4 entries, a start of 2 scans indexes 2 and 3, while a start of 3
-                ' scans nothing and returns 0.
-                If (intStartIndex < .Count - 1) Then
+                ' Example: with 4 entries, a start of 2 scans indexes 2 and 3, and a start of 3
+                ' scans index 3 only.
+                If (intStartIndex <= .Count - 1) Then
 
                     For ii As Integer = intStartIndex To .Count - 1
 
@@ -107,6 +107,7 @@ Namespace V322toV613.Address
                                     If IsEnableSendMode(source) Then
                                         ' The destination entry is overwritten in place, including
                                         ' its EditFlag, which is derived from the source.
+                                        If intProcessCnt >= intProcessCount Then Exit For
                                         ConvertItem(source, .Item(intMatchIndex(intProcessCnt)))
                                         intProcessCnt += 1
                                     End If

@@ -58,7 +58,7 @@ Namespace V421toV613.UserAuth
             ' 一旦全てのTrackを検索し、
             ' 変更があったものをリスト化
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For index = intStartIndex To .Count - 1
                         ' Only destination items at or after intStartIndex that are flagged Add or
                         ' Edit can be overwritten, and their indexes are kept in list order.
@@ -83,6 +83,7 @@ Namespace V421toV613.UserAuth
                                  DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' 対象のアイテムをコピーする
+                                    If intCurrentIndex >= intEditItemCount Then Exit For
                                     ConvertItem(sourceItem, destList(intEditItemList(intCurrentIndex)), IsMonochrome)
                                     intCurrentIndex += 1
                                 Case Else

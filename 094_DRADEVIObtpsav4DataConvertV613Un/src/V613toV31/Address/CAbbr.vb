@@ -52,7 +52,7 @@ Namespace V613toV31.Address
 			Dim successCount As Integer = 0
 
 			'## find
-			If intStartIndex < (destList.Count - 1) Then
+			If intStartIndex <= (destList.Count - 1) Then
 
 				For index = intStartIndex To destList.Count - 1
 					Select Case destList(index).EditFlag
@@ -87,6 +87,7 @@ Namespace V613toV31.Address
 								If IsEnableSendMode(disItem) Then
 									' Updates the existing object's fields in place. Fields that
 									' ConvertItem does not set keep their old values.
+									If successCount >= deleteOrEidtOldEntitiesCount Then Exit For
 									ConvertItem(disItem, destList(deleteOrEidtOldEntities(successCount)))
 									successCount += 1
 								End If

@@ -54,10 +54,8 @@ Namespace V613toV421.UserAuth
             ' destは基本的に編集済みであるため、間引かれた状態なので
             ' 更新先インデックスを作成しておく。
             With destList
-                ' Runs only when intStartIndex is below Count - 1. For example, with Count 5, a
-                ' start of 0 to 3 is processed, while a start of 4 or more returns 0 without
-                ' converting anything.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered _
@@ -83,6 +81,7 @@ Namespace V613toV421.UserAuth
                                 Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered _
                                         , DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' 前項にも記載があれ百ように、addはUpdとして扱われる
+                                    If intConvertedCount >= intDestCount Then Exit For
                                     ConvertItem(oUserInfo, .Item(intDestIndex(intConvertedCount)), oAppOption)
                                     ' Counts only source entries written into dest, so deleted
                                     ' source entries are not included in the returned total.

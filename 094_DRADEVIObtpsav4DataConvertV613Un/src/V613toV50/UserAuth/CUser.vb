@@ -31,10 +31,8 @@ Namespace V613toV50.UserAuth
             Dim intDestCount As Integer = 0
 
             With destList
-                ' The slots are filled only when intStartIndex is below the last index. With Count
-                ' 10 and start 3, indexes 3 to 9 are scanned. With start 9 or more, nothing is
-                ' filled and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     For indexNo As Integer = intStartIndex To (.Count - 1)
                         ' Only slots flagged Added or Edited in dest are reused as targets. Their
                         ' positions are kept in scan order.
@@ -48,8 +46,8 @@ Namespace V613toV50.UserAuth
 
                     If intAddableItems > 0 Then
                         ' Source items are paired in order with the collected slots. The number of
-                        ' items flagged EMPTY, Added or NoDelete must not exceed intAddableItems,
-                        ' since each one takes the next slot index.
+                        ' items flagged EMPTY, Added or NoDelete beyond the intAddableItems
+                        ' slots are not written.
                         For Each item As DataObjectV613.Device.UserAuth.CUserInfo In sourceList
                             Select Case item.EditFlag
                                 Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered _
@@ -57,6 +55,7 @@ Namespace V613toV50.UserAuth
                                     , DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' ConvertItem fills the slot object in place, so its return
                                     ' value is not needed here.
+                                    If intDestCount >= intAddableItems Then Exit For
                                     ConvertItem(item, .Item(arrAddableItems(intDestCount)), oAppOption)
                                     intDestCount += 1
                             End Select

@@ -36,9 +36,8 @@ Namespace V613toV53.UserAuth
             Dim intIndex As Integer = 0
 
             With destList
-                ' Runs only when intStartIndex is below Count - 1; otherwise nothing is converted
-                ' and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -59,6 +58,7 @@ Namespace V613toV53.UserAuth
                                 ' map position, so the number of such source entries must not
                                 ' exceed intTargetCount.
                                 Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
+                                    If intIndex >= intTargetCount Then Exit For
                                     ConvertItem(Item, .Item(intTargetIndexMap(intIndex)), oAppOption)
                                     intIndex = intIndex + 1
                             End Select

@@ -52,9 +52,8 @@ Namespace V613toV67.UserAuth
             intListCnt = 0
             j = 0
 
-            ' Runs only when intStartIndex is before the last index of destList; otherwise nothing
-            ' is converted and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= destList.Count - 1 Then
                 ' Collects, in order from intStartIndex, the positions of destination entries
                 ' flagged Add or Delete; these are the slots that receive source data.
                 For i = intStartIndex To destList.Count - 1
@@ -76,6 +75,7 @@ Namespace V613toV67.UserAuth
                             Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Update, _
                                  DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete
+                                If j >= intListCnt Then Exit For
                                 ConvertItem(itemSource, destList(intList(j)), oAppOption, IsMonochrome)
                                 j = j + 1
                         End Select

@@ -31,9 +31,8 @@ Public Class CUser
         Dim sourceIndex As Integer = 0
 
         With destList
-            ' Nothing is changed and 0 is returned unless intStartIndex is below the last index of
-            ' destList.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
                 For intIndex = intStartIndex To .Count - 1
 
                     ' Collects, in list order, the indices of dest items flagged Add or Edit.
@@ -59,6 +58,7 @@ Public Class CUser
                                  DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Edit
 
+                                If sourceIndex >= targetIndexArrayIndex Then Exit For
                                 ConvertItem(oSourceItem, .Item(targetIndexArray(sourceIndex)), oAppOption)
                                 sourceIndex = sourceIndex + 1
                         End Select
