@@ -45,6 +45,8 @@ Public Class CChangeCounterWriteSequence : Inherits CSdkSequence : Implements IC
         RaiseEvent NextProgress(10)
         If m_targetDevice Is Nothing Then
             m_ExecuteResult = False
+            RaiseEvent TakEnd()
+            Exit Sub
         End If
         ' Both snapshots are taken before WriteDeviceInfo reads the device again:
         ' m_BeforeDeviceData holds the DeviceDataB02 state the edit started from, and
@@ -116,8 +118,10 @@ Public Class CChangeCounterWriteSequence : Inherits CSdkSequence : Implements IC
                 ' the user, and answering No ends the sequence with USER_CANCEL.
                 If (myAuditStatus = EAuditLogStatus.Full) Then
                     Dim msgbox As New CMessageBox()
-                    progressResume()
+                    progressSuspend()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    progressResume()
+                    LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 ElseIf (myAuditStatus = EAuditLogStatus.NearFull) Then
                     Dim msgbox As New CMessageBox()
@@ -175,6 +179,7 @@ Public Class CChangeCounterWriteSequence : Inherits CSdkSequence : Implements IC
             Dim bResult As Boolean = CBackupDataFactory.SaveWithCryptoTo(_SuperSystemData, _SrcBackupFileName, m_CryptoKey)
             If (Not bResult) Then
                 LastError = ESDKLIBERROR.SAVE_BACKUP_ERROR
+                _SrcBackupFileName = ""
                 Return False
             End If
 
@@ -355,6 +360,9 @@ Public Class CChangeCounterWriteSequence : Inherits CSdkSequence : Implements IC
             End If
             Return True
         Catch ex As Exception
+            If LastError = ESDKLIBERROR.NO_ERROR AndAlso File.Exists(_SrcBackupFileName) Then
+                LastError = ESDKLIBERROR.SET_AUTHSETTING
+            End If
             Return False
         Finally
             Try
