@@ -62,7 +62,7 @@ Namespace UnityToTigris.V1toV1.Abbr
 
       ' 新しい分のみ調査する
       With objTigrisAbbrCollection
-        If intStartIndex < .Count - 1 Then
+        If intStartIndex <= .Count - 1 Then
           For i = intStartIndex To .Count - 1
             Select Case .Item(i).EditMode
               Case 0, 4
@@ -86,6 +86,7 @@ Namespace UnityToTigris.V1toV1.Abbr
               Select Case objUnityAbbr.EditFlag
                 Case DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.New, DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.Undefined, DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.Modified
                   ' 追加・編集の場合のみ
+                  If intCollectionCount >= intChangeCount Then Exit For
                   ConvertItem(objUnityAbbr, _
                         objTigrisAbbrCollection.Item(intInvalidIndex(intCollectionCount)), objTigrisDeviceInfo)
                   intCollectionCount += 1

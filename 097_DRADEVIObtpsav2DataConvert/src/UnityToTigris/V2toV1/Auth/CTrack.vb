@@ -88,8 +88,8 @@ Public Class CTrack
 
                 Next
 
-                ' Each converted track takes the next collected slot, so the free slots found must
-                ' be at least as many as the tracks converted.
+                ' Each converted track takes the next collected slot. Conversion stops once the
+                ' free slots found are used up.
                 If intTargetIndex > 0 Then
                     ' UnityToTigrisTrackへ変換
                     For Each objUnityTrack As UnityAuth.CTrackInfo In objUnityTrackCollection
@@ -101,6 +101,7 @@ Public Class CTrack
                                  UnityCommon.CEnumDefine.EEditFlag.Registered, _
                                  UnityCommon.CEnumDefine.EEditFlag.Modified
 
+                                If intSourceIndex >= intTargetIndex Then Exit For
                                 ' トラック情報を上書きする   
                                 ConvertItem(objUnityTrack, objTigrisTrackCollection.Item(aryTargetIndex(intSourceIndex)))
 
