@@ -84,7 +84,7 @@ Namespace AdminSetting.Network
 
             With [myClass]
                 .Enable = Enable
-                .FtpPrintPasswordChange = FtpPrintPasswordChange
+                .FtpPrintPasswordChange = FtpPrintPasswordChange.Copy()
                 .PortCommandSecurity = PortCommandSecurity
                 .CommandProhibition = CommandProhibition
             End With
