@@ -90,7 +90,7 @@ Namespace AdminSetting.Network
 			Dim cInfo As New CFtpd
 
 			cInfo.Enable = Me.Enable
-			cInfo.FtpPrintPasswordChange = Me.FtpPrintPasswordChange
+			cInfo.FtpPrintPasswordChange = Me.FtpPrintPasswordChange.Copy()
 			cInfo.PortCommandSecurity = Me.PortCommandSecurity
 			cInfo.CommandProhibition = Me.CommandProhibition
 			Return cInfo

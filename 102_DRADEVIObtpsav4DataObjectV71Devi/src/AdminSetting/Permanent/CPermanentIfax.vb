@@ -13,8 +13,8 @@ Namespace AdminSetting.Permanent
         ''' "On"/"Off" strings that ContentTypeAddition uses.
         ''' </summary>
         Private myEnable As String = False.ToString
-        Private myCharSet As String = "CharSet_us_ascii"
-        Private myMaxResolutionSetting As String = "MaxResolutionSetting_SuperFine"
+        Private myCharSet As String = CharSet_us_ascii
+        Private myMaxResolutionSetting As String = MaxResolutionSetting_SuperFine
         Private myMdnDsn As New CMdnDsn
         ''' <summary>
         ''' The file size is kept as text. Equals compares it as a string, so "0" and "00" differ.
