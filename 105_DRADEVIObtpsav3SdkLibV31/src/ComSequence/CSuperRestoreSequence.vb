@@ -317,9 +317,7 @@ Namespace ComSequence
                         progressResume()
                         'Job Cancel
                         LastError = CSdkSequence.ESDKLIBERROR.USER_CANCEL
-                        ' TaskEnd is raised again in Finally, so on this path handlers see it
-                        ' twice.
-                        RaiseEvent TaskEnd()
+                        Exit Sub
                         Exit Try
                     Else
                         m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
@@ -381,7 +379,7 @@ Namespace ComSequence
                         progressResume()
                         'Job Cancel
                         LastError = CSdkSequence.ESDKLIBERROR.USER_CANCEL
-                        RaiseEvent TaskEnd()
+                        Exit Sub
                         Exit Try
                     Else
                         m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
@@ -392,7 +390,7 @@ Namespace ComSequence
                     If Not Me.Login(m_DeviceManagementInfo) Then
                         LastError = ESDKLIBERROR.LOGIN
                         m_result = False
-                        RaiseEvent TaskEnd()
+                        Exit Sub
                         Exit Try
                     End If
                 End If
@@ -405,7 +403,7 @@ Namespace ComSequence
                 If Not GetSupportFunction() Then
                     LastError = CSdkSequence.ESDKLIBERROR.GET_SUPPORTFUNCTION
                     m_result = False
-                    RaiseEvent TaskEnd()
+                    Exit Sub
                     Exit Try
                 End If
 

@@ -350,9 +350,14 @@ Namespace Converter
 		Public Shared Sub UpdateToProgramKeyToSdk(ByVal source As DataObjectV31.Device.Address.CProgramKey, ByRef dest As cProgramKey)
 
 			'サイズコードの書き換え
-			source.ScanConfiguration.OriginalSize.SizeCode = SizeCodePSDAToSdk(source.ScanConfiguration.OriginalSize.SizeCode)
+			Dim psdaSizeCode As String = source.ScanConfiguration.OriginalSize.SizeCode
+			source.ScanConfiguration.OriginalSize.SizeCode = SizeCodePSDAToSdk(psdaSizeCode)
 
-            dest = CToSdkConverter.CopyToSdkData(source, dest)
+			Try
+                dest = CToSdkConverter.CopyToSdkData(source, dest)
+			Finally
+				source.ScanConfiguration.OriginalSize.SizeCode = psdaSizeCode
+			End Try
 			dest.SendConfiguration.TargetAddressType = eTargetAddressType.Abbr
 			dest.SendConfiguration.SendGroup = eComSendGroup.UnSet
 			' An unset original size is sent as 30 by 30 instead of zero.
