@@ -167,7 +167,7 @@ Namespace Utility
                 End If
 
             Catch ex As Exception
-
+                Throw
             Finally
                 'すべてのオブジェクトを解放
                 xmlDoc = Nothing

@@ -32,11 +32,14 @@ Partial Public Class CMessageUtility
             xmlDocPrams.LoadXml(readAdminSettingXML)
             ' SecurityContext Add
             Dim SecurityContextList_xnl As XmlNodeList = xmlDocPrams.SelectNodes("//SecurityContextList/SecurityContext")
-            Dim parentElm As XmlNode = SecurityContextList_xnl(0).ParentNode
-            xel = xmlDocPrams.CreateElement("ArraySize")
-            xel.InnerText = SecurityContextList_xnl.Count.ToString
-            ' The count is placed before the SecurityContext entries, under the same parent.
-            parentElm.InsertBefore(xel, parentElm.FirstChild)
+            ' ArraySize is added only when at least one SecurityContext element exists.
+            If SecurityContextList_xnl.Count > 0 Then
+                Dim parentElm As XmlNode = SecurityContextList_xnl(0).ParentNode
+                xel = xmlDocPrams.CreateElement("ArraySize")
+                xel.InnerText = SecurityContextList_xnl.Count.ToString
+                ' The count is placed before the SecurityContext entries, under the same parent.
+                parentElm.InsertBefore(xel, parentElm.FirstChild)
+            End If
             readAdminSettingXML = xmlDocPrams.InnerXml
 
 

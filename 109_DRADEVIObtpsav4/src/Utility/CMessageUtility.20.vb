@@ -35,10 +35,10 @@ Partial Public Class CMessageUtility
             If xcn Is Nothing Then
                 Return False
             Else
-                ' This path is not limited to CertificateVerificationSetting, so the first Enable
-                ' anywhere in the message is used. If there is none, .Value on Nothing throws, the
-                ' Catch returns False, and no field has been changed yet.
-                DeviceNetworkSetting.CertificateVerification.Enable = doc.SelectSingleNode("//Enable/text()").Value
+                ' This path is limited to CertificateVerificationSetting, so only its own Enable is
+                ' used. If there is none, .Value on Nothing throws, the Catch returns False, and no
+                ' field has been changed yet.
+                DeviceNetworkSetting.CertificateVerification.Enable = doc.SelectSingleNode("//CertificateVerificationSetting/Enable/text()").Value
                 If Not doc.SelectSingleNode("//CertificateVerificationSetting/TimeOut/text()") Is Nothing Then
                     DeviceNetworkSetting.CertificateVerification.TimeOut = isNullStr(doc.SelectSingleNode("//CertificateVerificationSetting/TimeOut/text()"))
                 End If

@@ -27,9 +27,13 @@ Namespace Utility
 
             Dim myxmldoc As XmlDocument = New System.Xml.XmlDocument
             myxmldoc.LoadXml(xmlMessage)
-            ' The Pswc/Enable element must be present. It is read before the AndroidPanel check,
-            ' and a missing element throws before any other field is set.
-            DeviceNetworkSetting.PswcEnable = myxmldoc.SelectSingleNode("//Pswc/Enable").InnerText
+            ' It is read before the AndroidPanel check, and a missing Pswc/Enable element returns
+            ' False before any other field is set.
+            Dim pswcEnableNode As System.Xml.XmlNode = myxmldoc.SelectSingleNode("//Pswc/Enable")
+            If (pswcEnableNode Is Nothing) Then
+                Return False
+            End If
+            DeviceNetworkSetting.PswcEnable = pswcEnableNode.InnerText
 
             'Create a Namespace Manager and add the namespace to it
             Dim oMsgNS As New System.Xml.XmlNamespaceManager(myxmldoc.NameTable)

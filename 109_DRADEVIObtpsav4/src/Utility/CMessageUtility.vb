@@ -81,8 +81,8 @@ Namespace Utility
 
         ''' <summary>
         ''' A reply counts as an acknowledgement when it has no Fault element in the SOAP 1.1
-        ''' envelope namespace. A Fault in any other namespace, or with no namespace, is not seen
-        ''' here.
+        ''' envelope namespace and none with no namespace. A Fault in any other namespace is not
+        ''' seen here.
         ''' </summary>
         Public Shared Function IsAck(ByVal xmlMessage As String, ByVal MessageNamespace As String) As Boolean
             Dim doc As New XmlDocument
@@ -96,7 +96,7 @@ Namespace Utility
             Try
                 faultnode = doc.SelectSingleNode("//env:Fault", nsmgr)
                 If (faultnode Is Nothing) Then
-                    faultnode = doc.SelectSingleNode("//env:Fault", nsmgr)
+                    faultnode = doc.SelectSingleNode("//Fault")
                 End If
 
                 If (faultnode Is Nothing) Then
@@ -186,22 +186,22 @@ Namespace Utility
 
                 ' faultcode is required. A missing node makes .Value throw, and the Catch then
                 ' turns that into Nothing.
-                fault.faultcode = doc.SelectSingleNode("//env:Fault/faultcode/text()", nsmgr).Value
-                If (doc.SelectSingleNode("//env:Fault/faultstring/text()", nsmgr) IsNot Nothing) Then
-                    fault.faultstring = doc.SelectSingleNode("//env:Fault/faultstring/text()", nsmgr).Value
+                fault.faultcode = faultnode.SelectSingleNode("faultcode/text()", nsmgr).Value
+                If (faultnode.SelectSingleNode("faultstring/text()", nsmgr) IsNot Nothing) Then
+                    fault.faultstring = faultnode.SelectSingleNode("faultstring/text()", nsmgr).Value
                 End If
                 ' Result is qualified with the message namespace ("m"), but its children are
                 ' unqualified. ResultInfo, FaultRequest and ErrorDetails are all required in the
                 ' same way as faultcode.
-                fault.detail.Result.ResultInfo = doc.SelectSingleNode("//env:Fault/detail/m:Result/ResultInfo/text()", nsmgr).Value
-                fault.detail.Result.FaultRequest = doc.SelectSingleNode("//env:Fault/detail/m:Result/FaultRequest/text()", nsmgr).Value
-                fault.detail.Result.ErrorDetails = doc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDetails/text()", nsmgr).Value
+                fault.detail.Result.ResultInfo = faultnode.SelectSingleNode("detail/m:Result/ResultInfo/text()", nsmgr).Value
+                fault.detail.Result.FaultRequest = faultnode.SelectSingleNode("detail/m:Result/FaultRequest/text()", nsmgr).Value
+                fault.detail.Result.ErrorDetails = faultnode.SelectSingleNode("detail/m:Result/ErrorDetails/text()", nsmgr).Value
 
                 ' 「ErrorDescription要素」には必須認証機能が反映されます。 
-                If (doc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", nsmgr) IsNot Nothing) Then
+                If (faultnode.SelectSingleNode("detail/m:Result/ErrorDescription/text()", nsmgr) IsNot Nothing) Then
                     ' ErrorDescription is optional. When it is absent, the field keeps whatever
                     ' value the new CFault gives it.
-                    fault.detail.Result.ErrorDescription = doc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", nsmgr).Value
+                    fault.detail.Result.ErrorDescription = faultnode.SelectSingleNode("detail/m:Result/ErrorDescription/text()", nsmgr).Value
                 End If
                 Return fault
 
