@@ -230,6 +230,7 @@ Partial Public Class CMessageUtility
                 retXml = ""
             End If
         Catch ex As Exception
+            Throw
         Finally
             paramXML = Nothing
             nodes = Nothing
