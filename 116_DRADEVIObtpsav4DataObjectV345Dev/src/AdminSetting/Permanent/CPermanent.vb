@@ -451,8 +451,8 @@ Namespace AdminSetting.Permanent
 		''' is a typed view over this same field.
 		''' </summary>
 		Private myEnable As String = "False"
-		Private myCharSet As String = "CharSet_us_ascii"
-		Private myMaxResolutionSetting As String = "MaxResolutionSetting_SuperFine"
+		Private myCharSet As String = CharSet_us_ascii
+		Private myMaxResolutionSetting As String = MaxResolutionSetting_SuperFine
 		Private myMdnDsn As New CMdnDsn
 		Private myFileSize As String = "0"
 		Private myReport As New CIfaxPermanentReport
