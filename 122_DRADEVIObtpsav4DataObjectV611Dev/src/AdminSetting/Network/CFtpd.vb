@@ -113,7 +113,7 @@ Namespace AdminSetting.Network
             Copy = New CFtpd
             With Copy
                 .Enable = Me.Enable
-                .FtpPrintPasswordChange = Me.FtpPrintPasswordChange
+                .FtpPrintPasswordChange = Me.FtpPrintPasswordChange.Copy()
                 .PortCommandSecurity = Me.PortCommandSecurity
                 .CommandProhibition = Me.CommandProhibition
             End With

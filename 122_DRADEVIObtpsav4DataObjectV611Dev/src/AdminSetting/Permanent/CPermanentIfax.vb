@@ -15,8 +15,8 @@ Namespace AdminSetting.Permanent
         ''' ContentTypeAddition uses "On"/"Off". The two conventions cannot be swapped.
         ''' </summary>
         Private myEnable As String = "False"
-        Private myCharSet As String = "CharSet_us_ascii"
-        Private myMaxResolutionSetting As String = "MaxResolutionSetting_SuperFine"
+        Private myCharSet As String = CharSet_us_ascii
+        Private myMaxResolutionSetting As String = MaxResolutionSetting_SuperFine
         Private myMdnDsn As New CMdnDsn()
         Private myFileSize As String = "0"
         Private myReport As New CIfaxPermanentReport
