@@ -17,9 +17,9 @@ Namespace AdminSetting.Permanent
         ''' </summary>
         Private myEnable As String = "False"
 
-        Private myCharSet As String = "CharSet_us_ascii"
+        Private myCharSet As String = CharSet_us_ascii
 
-        Private myMaxResolutionSetting As String = "MaxResolutionSetting_SuperFine"
+        Private myMaxResolutionSetting As String = MaxResolutionSetting_SuperFine
 
         Private myMdnDsn As New Parameter.CMdnDsn()
 
