@@ -272,7 +272,7 @@ Namespace SdkLibV611.ComSequence
             Dim requestID As Integer = 0
             Dim fragmentNo As Integer = 0
 
-            If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList Is Nothing Then
+            If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList Is Nothing OrElse m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList.Count = 0 Then
                 Return True
             End If
 
@@ -321,7 +321,7 @@ Namespace SdkLibV611.ComSequence
             ' the two must stay equal.
             Dim fileSize As Integer = 15414
 
-            If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList Is Nothing Then
+            If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList Is Nothing OrElse m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList.Count = 0 Then
                 Return True
             End If
 
