@@ -49,14 +49,16 @@ Public Class CDateTimeSetSequence
 
 		' デバイス接続
         RaiseEvent NextProgress(40)
-        ' These early returns sit before the Try, so a failed connect, login or SupportFunction
-        ' read skips the Finally cleanup.
+        ' This early return sits before the Try, so a failed connect skips the Finally cleanup.
         If False = Connect(m_DeviceManagementInfo) Then
 			' 接続エラー
 			LastError = ESDKLIBERROR.CONNECT
 			Return False
 		End If
 
+		' Every exit from here on, including a caught exception, passes through Finally, which
+		' unlocks, logs out, disconnects and closes the log.
+		Try
 		' ログイン
 		If False = Login(m_DeviceManagementInfo) Then
 			' ログインエラー
@@ -75,9 +77,6 @@ Public Class CDateTimeSetSequence
 			Return False
 		End If
 
-		' Every exit from here on, including a caught exception, passes through Finally, which
-		' unlocks, logs out, disconnects and closes the log.
-		Try
 			' デバイスロック開始
 			If False = EnterDeviceLock() Then
 				Return False
@@ -95,6 +94,7 @@ Public Class CDateTimeSetSequence
 			' A caught exception falls through to the end and returns the Boolean default, False.
 			Return True
 		Catch ex As Exception
+			If LastError = ESDKLIBERROR.NO_ERROR Then LastError = ESDKLIBERROR.SET_DATETIME
 		Finally
 			' An exception in any cleanup step is swallowed and skips the steps after it.
 			Try

@@ -284,7 +284,7 @@ Namespace ComSequence
                         'プログレスをスタートする
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
-                        RaiseEvent TaskEnd()
+                        Exit Sub
                         Return
                     End If
                     'デバイス情報資源の生成
@@ -360,7 +360,7 @@ Namespace ComSequence
                         'プログレスをスタートする
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
-                        RaiseEvent TaskEnd()
+                        Exit Sub
                         Return
                     End If
                     'デバイス情報資源の生成
@@ -373,7 +373,7 @@ Namespace ComSequence
                         'ユーザーは情報間がったので、操作中止
                         LastError = ESDKLIBERROR.LOGIN
                         m_result = False
-                        RaiseEvent TaskEnd()
+                        Exit Sub
                         Return
                     End If
                 End If
@@ -388,7 +388,7 @@ Namespace ComSequence
                 If Not GetSupportFunction() Then
                     LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     m_result = False
-                    RaiseEvent TaskEnd()
+                    Exit Sub
                 End If
 
                 '4.装置操作禁止開始

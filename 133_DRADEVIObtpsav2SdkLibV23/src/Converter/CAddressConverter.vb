@@ -327,8 +327,13 @@ Namespace Converter
         Public Shared Sub UpdateToProgramKeyToSdk(ByVal source As DeviceData.Address.CProgramKey, ByRef dest As SDKConvert.cProgramKey)
             ' The size code is converted before the copy so the SDK structure receives the
             ' SDK-side name, for example "11x15" as "Item11x15".
-            source.ScanConfiguration.OriginalSize.SizeCode = SizeCodePSDAToSdk( source.ScanConfiguration.OriginalSize.SizeCode )
-            dest = DirectCast(CToSdkConverter.CopyToSdkData(source, dest), SDKConvert.cProgramKey)
+            Dim psdaSizeCode As String = source.ScanConfiguration.OriginalSize.SizeCode
+            source.ScanConfiguration.OriginalSize.SizeCode = SizeCodePSDAToSdk( psdaSizeCode )
+            Try
+                dest = DirectCast(CToSdkConverter.CopyToSdkData(source, dest), SDKConvert.cProgramKey)
+            Finally
+                source.ScanConfiguration.OriginalSize.SizeCode = psdaSizeCode
+            End Try
 
             '(UIより不正な設定がきたらここで補正をかける)
             dest.SendConfiguration.TargetAddressType = SDKConvert.eTargetAddressType.AbbrNo

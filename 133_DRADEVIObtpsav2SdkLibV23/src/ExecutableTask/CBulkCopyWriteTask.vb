@@ -92,9 +92,8 @@ Namespace ExecutableTask
             '接続
             '-------------------------------------------------------------------
             If Not Connect(_DeviceManagementInfo) Then
-                ' Failures in connect, login and the first capability read return before the Try
-                ' block, so no unlock, logout or disconnect runs for them and TaskEnd is not
-                ' raised.
+                ' A connect failure returns before the Try block, so no unlock, logout or
+                ' disconnect runs for it and TaskEnd is not raised.
                 LastError = CSdkSequence.ESDKLIBERROR.CONNECT
                 m_ExecuteResult = False
                 Exit Sub '失敗（戻り）
@@ -103,6 +102,7 @@ Namespace ExecutableTask
             '-------------------------------------------------------------------
             'ログイン
             '-------------------------------------------------------------------
+            Try
             If Not Login(_DeviceManagementInfo) Then
                 LastError = CSdkSequence.ESDKLIBERROR.LOGIN
                 m_ExecuteResult = False
@@ -125,10 +125,9 @@ Namespace ExecutableTask
                 Exit Sub '失敗（戻り）
             End If
 
-            ' Everything from the device lock on sits inside this Try, so the Finally always
+            ' Everything from the login on sits inside this Try, so the Finally always
             ' unlocks, logs out, disconnects, writes the log footer and raises TaskEnd, whether
             ' the steps below end by Exit Sub, by exception or normally.
-            Try
                 '-------------------------------------------------------------------
                 'デバイスロック
                 '-------------------------------------------------------------------
