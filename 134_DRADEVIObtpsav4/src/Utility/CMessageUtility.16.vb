@@ -351,7 +351,7 @@ Partial Public Class CMessageUtility
         ' AnyString is written only when AddString is exactly "AnyString" (the comparison is
         ' case-sensitive). AddString must not be Nothing.
         If Scan.ScanFileNameSetting.AddString.Equals("AnyString") Then
-            output.Append(String.Format("<AnyString>{0}</AnyString>", Scan.ScanFileNameSetting.AnyString))
+            output.Append(String.Format("<AnyString>{0}</AnyString>", ToSafeHtml(Scan.ScanFileNameSetting.AnyString)))
 
         End If
         output.Append("</ScanFileNameSetting>")
@@ -539,6 +539,7 @@ Partial Public Class CMessageUtility
             End If
 
         Catch ex As Exception
+            Throw
         Finally
             xmlDoc = Nothing
             nodeList = Nothing

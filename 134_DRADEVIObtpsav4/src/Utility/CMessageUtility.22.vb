@@ -542,12 +542,13 @@ Namespace Utility
 
                 ' SecurityContextListの要素数を取得する
                 Dim targetNodes As XmlNodeList = doc.SelectNodes("//SecurityContextList/SecurityContext")
-                ' With no SecurityContext element, targetNodes(0) throws and the function returns
-                ' Nothing.
-                Dim parentNode As XmlNode = targetNodes(0).ParentNode
-                Dim addElement As XmlElement = doc.CreateElement("ArraySize")
-                addElement.InnerText = targetNodes.Count.ToString()
-                parentNode.InsertBefore(addElement, parentNode.FirstChild)
+                ' ArraySize is added only when at least one SecurityContext element exists.
+                If targetNodes.Count > 0 Then
+                    Dim parentNode As XmlNode = targetNodes(0).ParentNode
+                    Dim addElement As XmlElement = doc.CreateElement("ArraySize")
+                    addElement.InnerText = targetNodes.Count.ToString()
+                    parentNode.InsertBefore(addElement, parentNode.FirstChild)
+                End If
 
                 ' The full document is kept here, including its root tag.
                 targetString = doc.InnerXml

@@ -652,9 +652,9 @@ Namespace Utility
                     Return False
                 End If
 
-                ' This takes the first Enable element in document order, whatever its parent; a
-                ' missing one ends in the catch below with False.
-                DeviceNetworkSetting.CertificateVerification.Enable = document.SelectSingleNode("//Enable/text()").Value
+                ' This takes the Enable element of CertificateVerificationSetting; a missing one
+                ' ends in the catch below with False.
+                DeviceNetworkSetting.CertificateVerification.Enable = document.SelectSingleNode("//CertificateVerificationSetting/Enable/text()").Value
 
                 ' Optional fields are overwritten only when their node has text; absent ones keep
                 ' their previous values.

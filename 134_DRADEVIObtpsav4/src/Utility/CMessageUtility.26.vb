@@ -66,9 +66,13 @@ Partial Public Class CMessageUtility
         Dim oXmlDocument As XmlDocument
         oXmlDocument = New XmlDocument
         oXmlDocument.LoadXml(xmlMessage)
-        ' This is read before the AndroidPanel check and without a presence check. The message
-        ' must contain Pswc/Enable, or this line throws to the caller, since nothing here catches.
-        DeviceNetworkSetting.PswcEnable = oXmlDocument.SelectSingleNode("//Pswc/Enable").InnerText
+        ' This is read before the AndroidPanel check. A message without Pswc/Enable returns
+        ' False.
+        Dim pswcEnableNode As System.Xml.XmlNode = oXmlDocument.SelectSingleNode("//Pswc/Enable")
+        If (pswcEnableNode Is Nothing) Then
+            Return False
+        End If
+        DeviceNetworkSetting.PswcEnable = pswcEnableNode.InnerText
         Dim nsm As XmlNamespaceManager = New XmlNamespaceManager(oXmlDocument.NameTable)
         nsm.AddNamespace("m", MessageNamespace)
         ' Unprefixed XPath names match only elements in no namespace.

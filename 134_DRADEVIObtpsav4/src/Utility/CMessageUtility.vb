@@ -165,21 +165,21 @@ Namespace Utility
                 End If
 
                 ' Obligation
-                fault.faultcode = xmlDoc.SelectSingleNode("//env:Fault/faultcode/text()", nsmgr).Value
+                fault.faultcode = node.SelectSingleNode("faultcode/text()", nsmgr).Value
                 ' Optional
-                If xmlDoc.SelectSingleNode("//env:Fault/faultstring/text()", nsmgr) IsNot Nothing Then
-                    fault.faultstring = xmlDoc.SelectSingleNode("//env:Fault/faultstring/text()", nsmgr).Value
+                If node.SelectSingleNode("faultstring/text()", nsmgr) IsNot Nothing Then
+                    fault.faultstring = node.SelectSingleNode("faultstring/text()", nsmgr).Value
                 End If
                 ' Obligation
-                fault.detail.Result.ResultInfo = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ResultInfo/text()", nsmgr).Value
+                fault.detail.Result.ResultInfo = node.SelectSingleNode("detail/m:Result/ResultInfo/text()", nsmgr).Value
                 ' Obligation
-                fault.detail.Result.FaultRequest = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/FaultRequest/text()", nsmgr).Value
+                fault.detail.Result.FaultRequest = node.SelectSingleNode("detail/m:Result/FaultRequest/text()", nsmgr).Value
                 ' ErrorDetails, like faultcode, ResultInfo and FaultRequest, is read without a
                 ' check. If any of them is missing or empty, the Nothing node throws, the Catch
                 ' runs, and the function returns Nothing rather than a partly filled CFault.
-                fault.detail.Result.ErrorDetails = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDetails/text()", nsmgr).Value
-                If xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", nsmgr) IsNot Nothing Then
-                    fault.detail.Result.ErrorDescription = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", nsmgr).Value
+                fault.detail.Result.ErrorDetails = node.SelectSingleNode("detail/m:Result/ErrorDetails/text()", nsmgr).Value
+                If node.SelectSingleNode("detail/m:Result/ErrorDescription/text()", nsmgr) IsNot Nothing Then
+                    fault.detail.Result.ErrorDescription = node.SelectSingleNode("detail/m:Result/ErrorDescription/text()", nsmgr).Value
                 End If
 
                 Return fault

@@ -110,9 +110,8 @@ Namespace SdkLibV74.ComSequence
         End Function
 
         Public Function DeleteProgramKey(ByVal pgList As CProgramKeyCollection, ByRef bActiveJobChk As Boolean) As Boolean
-            ' This checks the same support flag as the abbreviation methods, not
-            ' isSupportProgramKey, which DeleteProgramKeyAll uses.
-            If False = Me.isSupportAbbr Then
+            ' This checks isSupportProgramKey, the same support flag as DeleteProgramKeyAll.
+            If False = Me.isSupportProgramKey Then
                 Return True
             End If
 

@@ -145,6 +145,7 @@ Namespace SdkLibV74.ComSequence
 
 				' TsiConfiguration2 entries are compared and sent in a second pass, after every
 				' entry in the first list has been acknowledged.
+				excutingStatusDefailTitleSub = "/" & m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Count
 				For i = 0 To Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Count - 1
 
 					If Not Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList(i).Equals(Me.m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList(i)) Then
