@@ -830,9 +830,9 @@ Namespace Utility
             strBuf.Append(String.Format("<FunctionInitial>{0}</FunctionInitial>", CStr(Scan.ScanFileNameSetting.FunctionInitial)))
             strBuf.Append(String.Format("<AddString>{0}</AddString>", CStr(Scan.ScanFileNameSetting.AddString)))
             ' AnyString is only written when AddString is exactly "AnyString", matched
-            ' case-sensitively. It is inserted without escaping.
+            ' case-sensitively. It is escaped like the other free texts.
             If Scan.ScanFileNameSetting.AddString.Equals("AnyString") Then
-                strBuf.Append(String.Format("<AnyString>{0}</AnyString>", CStr(Scan.ScanFileNameSetting.AnyString)))
+                strBuf.Append(String.Format("<AnyString>{0}</AnyString>", ToSafeHtml(Scan.ScanFileNameSetting.AnyString)))
             End If
             strBuf.Append("</ScanFileNameSetting>")
 

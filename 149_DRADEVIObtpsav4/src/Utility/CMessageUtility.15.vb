@@ -184,7 +184,7 @@ Namespace Utility
                 End If
 
             Catch ex As Exception
-                ' 処理継続
+                Throw
             Finally
                 xmlDoc = Nothing
                 nodes = Nothing

@@ -22,13 +22,15 @@ Namespace Utility
                 doc.LoadXml(xmlStr)
 
                 ' The ArraySize element holds the number of SecurityContext entries and goes in as
-                ' the first child of their parent. With no SecurityContext at all, xmlNl(0) is
-                ' Nothing, the ParentNode access throws, and the function returns Nothing.
+                ' the first child of their parent.
                 Dim xmlNl As XmlNodeList = doc.SelectNodes("//SecurityContextList/SecurityContext")
-                Dim Xmlnp As XmlNode = xmlNl(0).ParentNode
-                Dim xmlne As XmlElement = doc.CreateElement("ArraySize")
-                xmlne.InnerText = xmlNl.Count.ToString
-                Xmlnp.InsertBefore(xmlne, Xmlnp.FirstChild)
+                ' ArraySize is added only when at least one SecurityContext element exists.
+                If xmlNl.Count > 0 Then
+                    Dim Xmlnp As XmlNode = xmlNl(0).ParentNode
+                    Dim xmlne As XmlElement = doc.CreateElement("ArraySize")
+                    xmlne.InnerText = xmlNl.Count.ToString
+                    Xmlnp.InsertBefore(xmlne, Xmlnp.FirstChild)
+                End If
 
                 xmlStr = doc.InnerXml
                 xmlStr = xmlStr & CXmlSerializeUtility.GetSerializedXml(target, GetType(Network.CSingleSignOnService), MessageNamespace)

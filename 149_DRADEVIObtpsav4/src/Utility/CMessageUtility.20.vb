@@ -40,10 +40,9 @@ Partial Public Class CMessageUtility
 
             ' Enable is the one field read without a presence check. If the message has no Enable
             ' text, .Value on Nothing throws, the Catch below returns False, and nothing on
-            ' DeviceNetworkSetting has been changed yet. The path is not limited to
-            ' CertificateVerificationSetting, so the first Enable element anywhere in the message
-            ' is used.
-            DeviceNetworkSetting.CertificateVerification.Enable = doc.SelectSingleNode("//Enable/text()").Value
+            ' DeviceNetworkSetting has been changed yet. The path is limited to
+            ' CertificateVerificationSetting, so only its own Enable is used.
+            DeviceNetworkSetting.CertificateVerification.Enable = doc.SelectSingleNode("//CertificateVerificationSetting/Enable/text()").Value
             ' Each field is assigned only when its element has a text node. A missing or empty
             ' element, such as <TimeOut/>, leaves the value already on the object.
             If doc.SelectSingleNode("//CertificateVerificationSetting/TimeOut/text()") IsNot Nothing Then

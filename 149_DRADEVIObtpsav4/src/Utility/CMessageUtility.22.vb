@@ -13,9 +13,12 @@ Namespace Utility
                                                    ) As Boolean
             Dim oXmlDocument As New XmlDocument
             oXmlDocument.LoadXml(xmlMessage)
-            ' This read is not guarded. If Pswc/Enable is missing, the exception goes to the
-            ' caller before AndroidPanel is looked at.
-            DeviceNetworkSetting.PswcEnable = oXmlDocument.SelectSingleNode("//Pswc/Enable").InnerText
+            ' If Pswc/Enable is missing, False is returned before AndroidPanel is looked at.
+            Dim pswcEnableNode As System.Xml.XmlNode = oXmlDocument.SelectSingleNode("//Pswc/Enable")
+            If (pswcEnableNode Is Nothing) Then
+                Return False
+            End If
+            DeviceNetworkSetting.PswcEnable = pswcEnableNode.InnerText
             Dim oNamespace As New XmlNamespaceManager(oXmlDocument.NameTable)
             oNamespace.AddNamespace("m", MessageNamespace)
 

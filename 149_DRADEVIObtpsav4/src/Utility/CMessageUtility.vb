@@ -131,10 +131,10 @@ Namespace Utility
             Try
                 xmlNode = xmlDoc.SelectSingleNode("//env:Fault", nsmgr)
                 If xmlNode Is Nothing Then
-                    xmlNode = xmlDoc.SelectSingleNode("//env:Fault", nsmgr)
+                    xmlNode = xmlDoc.SelectSingleNode("//Fault")
                 End If
 
-                ' True means no SOAP 1.1 Fault element anywhere in the document, at any depth.
+                ' True means no Fault element, SOAP 1.1 or unqualified, anywhere in the document.
                 If xmlNode Is Nothing Then
                     ' 無の場合
                     Return True
@@ -247,25 +247,25 @@ Namespace Utility
                 Else
                     ' 有の場合
                     ' faultcode
-                    fault.faultcode = xmlDoc.SelectSingleNode("//env:Fault/faultcode/text()", nsmgr).Value
+                    fault.faultcode = xmlNode.SelectSingleNode("faultcode/text()", nsmgr).Value
 
                     ' faultstring
-                    If xmlDoc.SelectSingleNode("//env:Fault/faultstring/text()", nsmgr) Is Nothing = False Then
-                        fault.faultstring = xmlDoc.SelectSingleNode("//env:Fault/faultstring/text()", nsmgr).Value
+                    If xmlNode.SelectSingleNode("faultstring/text()", nsmgr) Is Nothing = False Then
+                        fault.faultstring = xmlNode.SelectSingleNode("faultstring/text()", nsmgr).Value
                     End If
 
                     ' ResultInfo
-                    fault.detail.Result.ResultInfo = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ResultInfo/text()", nsmgr).Value
+                    fault.detail.Result.ResultInfo = xmlNode.SelectSingleNode("detail/m:Result/ResultInfo/text()", nsmgr).Value
 
                     ' FaultRequest
-                    fault.detail.Result.FaultRequest = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/FaultRequest/text()", nsmgr).Value
+                    fault.detail.Result.FaultRequest = xmlNode.SelectSingleNode("detail/m:Result/FaultRequest/text()", nsmgr).Value
 
                     ' ErrorDetails
-                    fault.detail.Result.ErrorDetails = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDetails/text()", nsmgr).Value
+                    fault.detail.Result.ErrorDetails = xmlNode.SelectSingleNode("detail/m:Result/ErrorDetails/text()", nsmgr).Value
 
                     ' ErrorDescription
-                    If xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", nsmgr) Is Nothing = False Then
-                        fault.detail.Result.ErrorDescription = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", nsmgr).Value
+                    If xmlNode.SelectSingleNode("detail/m:Result/ErrorDescription/text()", nsmgr) Is Nothing = False Then
+                        fault.detail.Result.ErrorDescription = xmlNode.SelectSingleNode("detail/m:Result/ErrorDescription/text()", nsmgr).Value
                     End If
                     Return fault
                 End If

@@ -860,11 +860,10 @@ Namespace SdkLibV53.ComSequence
                 startNumber = 30000
             End If
 
-            ' AuthNo is index + 1, so user 0 gets 1. For DeviceAndExtServer the loop starts at
-            ' index 30000, so only users from the 30001st on are renumbered, getting 30001 upward.
-            ' With fewer users nothing is renumbered.
-            For i As Integer = startNumber To oUserInfoCollection.Count - 1
-                newAuthNo = (i + 1).ToString
+            ' AuthNo is index + 1, so user 0 gets 1. For DeviceAndExtServer the numbers start
+            ' after 30000, so user 0 gets 30001.
+            For i As Integer = 0 To oUserInfoCollection.Count - 1
+                newAuthNo = (startNumber + i + 1).ToString
                 oUserInfoCollection.Item(i).AuthUserSetting.AuthNo = newAuthNo
                 oUserInfoCollection.Item(i).AuthCounter.AuthNo = newAuthNo
                 ' Flagged Add because all users were deleted from the device before registration.

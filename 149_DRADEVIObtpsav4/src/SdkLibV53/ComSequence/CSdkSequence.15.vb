@@ -79,7 +79,7 @@ Namespace SdkLibV53.ComSequence
         ''' <param name="pgList">target programkey</param>
         ''' <returns>Result</returns>
         Public Function DeleteProgramKey(ByVal pgList As CProgramKeyCollection) As Boolean
-            If Not Me.isSupportAbbr() Then
+            If Not Me.isSupportProgramKey() Then
                 Return True
             End If
             Dim bOverWrite As Boolean = False

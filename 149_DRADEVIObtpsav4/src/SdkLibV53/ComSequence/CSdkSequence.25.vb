@@ -380,6 +380,7 @@ Partial Public MustInherit Class CSdkSequence
                 log("DeletePackageData", True, GetMessageResource("ProgramKey"))
             Else
                 m_Fault = CMessageUtility.GetFault(res, m_MessageNamespace)
+                GetOpenApiError()
                 log("DeletePackageData", False, GetMessageResource("ProgramKey"))
 
                 Return False

@@ -150,12 +150,11 @@ Namespace SdkLibV53.ComSequence
         Public Function DeleteOpenapiAppIcon_App() As Boolean
             Dim ScockTimeout As Integer = 0
             Dim httpTimeout As Integer = 0
-            If Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList Is Nothing Then
+            If Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList Is Nothing OrElse Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList.Count = 0 Then
                 Return True
             End If
-            ' Only entry 0 of the app list decides for the whole list. It is read outside the Try,
-            ' so a list that is not Nothing must hold at least one entry, or this throws to the
-            ' caller.
+            ' Only entry 0 of the app list decides for the whole list. It is read outside the Try;
+            ' an empty list counts as nothing to send.
             If Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList(0).IsIconRegistration = True Then
                 Return True
             End If
@@ -197,7 +196,7 @@ Namespace SdkLibV53.ComSequence
             ' literal 15414 in the request below. Changing one without the other makes the
             ' declared size disagree with the attached data.
             appListIconFileSize = 15414
-            If Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList Is Nothing Then
+            If Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList Is Nothing OrElse Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList.Count = 0 Then
                 Return True
             End If
             ' This method and DeleteOpenapiAppIcon_App are complementary. That one acts only when

@@ -527,8 +527,8 @@ Namespace SdkLibV53.ComSequence
                     End If
                 Next
                 ' TsiConfiguration2 entries go out with the same Tsi request item but are built by
-                ' GetTsi2SettingMessage. The progress text still uses the count of the first list,
-                ' so the second pass reports "k/" followed by TsiList.Count.
+                ' GetTsi2SettingMessage. The progress text shows this list's own count.
+                strCount = "/" & CStr(Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Count)
                 For iCnt = 0 To Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Count - 1
                     ' チェック
                     If Not (Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList(iCnt).Equals(Me.m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList(iCnt))) Then
