@@ -11,9 +11,9 @@ Namespace AdminSetting.Permanent
         ''' <summary>有効設定</summary>
         Private myEnable As String = "False"
         ''' <summary>character set</summary>
-        Private myCharSet As String = "CharSet_us_ascii"
+        Private myCharSet As String = CharSet_us_ascii
         ''' <summary>最大解像度設定</summary>
-        Private myMaxResolutionSetting As String = "MaxResolutionSetting_SuperFine"
+        Private myMaxResolutionSetting As String = MaxResolutionSetting_SuperFine
         ''' <summary>MDN/DSN問い合わせ機能</summary>
         Private myMdnDsn As New CMdnDsn
         ''' <summary>ファイル容量 E_SET#_IFAX_FILE_SIZE_M</summary>
