@@ -297,7 +297,7 @@ Namespace Utility
             ' case-sensitive.
             xmlDoc.Append(String.Format("<AddString>{0}</AddString>", Scan.ScanFileNameSetting.AddString))
             If Scan.ScanFileNameSetting.AddString.Equals("AnyString") Then
-                xmlDoc.Append(String.Format("<AnyString>{0}</AnyString>", Scan.ScanFileNameSetting.AnyString))
+                xmlDoc.Append(String.Format("<AnyString>{0}</AnyString>", ToSafeHtml(Scan.ScanFileNameSetting.AnyString)))
             End If
             xmlDoc.Append("</ScanFileNameSetting>")
             xmlDoc.Append("<SearchablePdfFileNameCreate>")
@@ -404,8 +404,7 @@ Namespace Utility
             Dim nodes As System.Xml.XmlNodeList
             Dim parentNode As System.Xml.XmlNode
             Dim newNode As System.Xml.XmlElement
-            ' If anything in this block throws, the method returns the serialized XML with CRLFs
-            ' restored, not an empty string.
+            ' If anything in this block throws, the exception is passed on to the caller.
             Try
                 ' Each record type gets its own ArraySize under its list parent. The count covers
                 ' all matches in the document.
@@ -465,7 +464,7 @@ Namespace Utility
                     tempXml = ""
                 End If
             Catch ex As Exception
-
+                Throw
             Finally
                 xmlDoc = Nothing
                 nodes = Nothing

@@ -503,13 +503,14 @@ Partial Public Class CMessageUtility
                 target.SingleSignOnService, GetType(DataObjectV71.Device.AdminSetting.Network.CSingleSignOnService), MessageNamespace)
             xmlData.LoadXml(sFinal)
 
-            ' At least one SecurityContext must exist. With none, xn(0) throws and the method
-            ' returns Nothing.
             Dim xn As XmlNodeList = xmlData.SelectNodes("//SecurityContextList/SecurityContext")
-            Dim xnode As XmlNode = xn(0).ParentNode
-            Dim xElm As XmlElement = xmlData.CreateElement("ArraySize")
-            xElm.InnerText = xn.Count.ToString()
-            xnode.InsertBefore(xElm, xnode.FirstChild)
+            ' ArraySize is added only when at least one SecurityContext element exists.
+            If xn.Count > 0 Then
+                Dim xnode As XmlNode = xn(0).ParentNode
+                Dim xElm As XmlElement = xmlData.CreateElement("ArraySize")
+                xElm.InnerText = xn.Count.ToString()
+                xnode.InsertBefore(xElm, xnode.FirstChild)
+            End If
 
             sFinal = xmlData.InnerXml() & _
                 CXmlSerializeUtility.GetSerializedXml( _

@@ -560,9 +560,9 @@ Namespace Utility
                 If xmlDoc.SelectSingleNode("//CertificateVerificationSetting") Is Nothing Then
                     Return False
                 End If
-                ' This also takes the first Enable text anywhere in the reply. A missing value
+                ' This takes the Enable text of CertificateVerificationSetting. A missing value
                 ' throws and ends in False.
-                DeviceNetworkSetting.CertificateVerification.Enable = xmlDoc.SelectSingleNode("//Enable/text()").Value
+                DeviceNetworkSetting.CertificateVerification.Enable = xmlDoc.SelectSingleNode("//CertificateVerificationSetting/Enable/text()").Value
                 ' Absent optional fields leave the existing CertificateVerification values
                 ' unchanged.
                 If xmlDoc.SelectSingleNode("//CertificateVerificationSetting/TimeOut/text()") IsNot Nothing Then

@@ -18,7 +18,11 @@ Partial Public Class CMessageUtility
 		CreateDoc.LoadXml(xmlMessage)
 
 		' Pswc
-		DeviceNetworkSetting.PswcEnable = CreateDoc.SelectSingleNode("//Pswc/Enable").InnerText
+		Dim pswcEnableNode As System.Xml.XmlNode = CreateDoc.SelectSingleNode("//Pswc/Enable")
+		If (pswcEnableNode Is Nothing) Then
+			Return False
+		End If
+		DeviceNetworkSetting.PswcEnable = pswcEnableNode.InnerText
 
 		' XmlNameSpaceManager
 		Dim xmlNSMgr As New XmlNamespaceManager(CreateDoc.NameTable)

@@ -224,25 +224,25 @@ Partial Public Class CMessageUtility
             Else
 
                 'faultcode
-                objCFault.faultcode = Doc.SelectSingleNode("//env:Fault/faultcode/text()", Nsmgr).Value
+                objCFault.faultcode = tempNode.SelectSingleNode("faultcode/text()", Nsmgr).Value
 
                 'faultstring
-                If Not Doc.SelectSingleNode("//env:Fault/faultstring/text()", Nsmgr) Is Nothing Then
-                    objCFault.faultstring = Doc.SelectSingleNode("//env:Fault/faultstring/text()", Nsmgr).Value
+                If Not tempNode.SelectSingleNode("faultstring/text()", Nsmgr) Is Nothing Then
+                    objCFault.faultstring = tempNode.SelectSingleNode("faultstring/text()", Nsmgr).Value
                 End If
 
                 'resuilt info
-                objCFault.detail.Result.ResultInfo = Doc.SelectSingleNode("//env:Fault/detail/m:Result/ResultInfo/text()", Nsmgr).Value
+                objCFault.detail.Result.ResultInfo = tempNode.SelectSingleNode("detail/m:Result/ResultInfo/text()", Nsmgr).Value
 
                 'fault request
-                objCFault.detail.Result.FaultRequest = Doc.SelectSingleNode("//env:Fault/detail/m:Result/FaultRequest/text()", Nsmgr).Value
+                objCFault.detail.Result.FaultRequest = tempNode.SelectSingleNode("detail/m:Result/FaultRequest/text()", Nsmgr).Value
 
                 'error details
-                objCFault.detail.Result.ErrorDetails = Doc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDetails/text()", Nsmgr).Value
+                objCFault.detail.Result.ErrorDetails = tempNode.SelectSingleNode("detail/m:Result/ErrorDetails/text()", Nsmgr).Value
 
                 'error description
-                If Not Doc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", Nsmgr) Is Nothing Then
-                    objCFault.detail.Result.ErrorDescription = Doc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", Nsmgr).Value
+                If Not tempNode.SelectSingleNode("detail/m:Result/ErrorDescription/text()", Nsmgr) Is Nothing Then
+                    objCFault.detail.Result.ErrorDescription = tempNode.SelectSingleNode("detail/m:Result/ErrorDescription/text()", Nsmgr).Value
                 End If
 
                 Return objCFault

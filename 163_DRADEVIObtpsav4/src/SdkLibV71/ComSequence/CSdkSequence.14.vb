@@ -129,9 +129,8 @@ Namespace SdkLibV71.ComSequence
         ''' <returns>Delete Program Key action is success or not</returns>
         Public Function DeleteProgramKey(ByVal pgList As CProgramKeyCollection, ByRef bActiveJobChk As Boolean) As Boolean
 
-            ' Program key deletion is gated on isSupportAbbr(), while DeleteProgramKeyAll checks
-            ' isSupportProgramKey().
-            If isSupportAbbr() = False Then
+            ' Program key deletion is gated on isSupportProgramKey(), as DeleteProgramKeyAll is.
+            If isSupportProgramKey() = False Then
                 Return True
             End If
 

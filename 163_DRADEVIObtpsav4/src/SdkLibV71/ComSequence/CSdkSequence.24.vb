@@ -507,6 +507,7 @@ Namespace SdkLibV71.ComSequence
                     'ResponseがNackだったとき
 
                     m_Fault = CMessageUtility.GetFault(responseXml, m_MessageNamespace)
+                    GetOpenApiError()
                     Me.log("DeletePackageData", False, GetMessageResource("ProgramKey"))
                     Return False
                 End If

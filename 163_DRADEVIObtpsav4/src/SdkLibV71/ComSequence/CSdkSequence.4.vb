@@ -147,6 +147,7 @@ Namespace SdkLibV71.ComSequence
                 Next ngIndex
 
                 ' TSI differential check write by Index ----------------------------------------
+                strTargetMsgTotal = "/" & m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Count
                 For ngIndex = 0 To m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Count - 1
                     If Not m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList(ngIndex).Equals( _
                     m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList(ngIndex)) Then
