@@ -26,8 +26,8 @@ Namespace AdminSetting.Permanent
         ''' field as a Boolean.
         ''' </summary>
         Private myEnable As String = "False"
-        Private myCharSet As String = "CharSet_us_ascii"
-        Private myMaxResolutionSetting As String = "MaxResolutionSetting_SuperFine"
+        Private myCharSet As String = CharSet_us_ascii
+        Private myMaxResolutionSetting As String = MaxResolutionSetting_SuperFine
         Private myMdnDsn As New CMdnDsn
         Private myFileSize As String = "0"
         Private myReport As New CIfaxPermanentReport
