@@ -68,13 +68,13 @@ Namespace AdminSetting.Permanent
         ''' char set
         ''' </summary>
         ''' <remarks></remarks>
-        Private myCharSet As String = "CharSet_us_ascii"
+        Private myCharSet As String = CharSet_us_ascii
 
         ''' <summary>
         ''' MaxResolutionSetting
         ''' </summary>
         ''' <remarks></remarks>
-        Private myMaxResolutionSetting As String = "MaxResolutionSetting_SuperFine"
+        Private myMaxResolutionSetting As String = MaxResolutionSetting_SuperFine
 
         ''' <summary>
         ''' mdn dsn
