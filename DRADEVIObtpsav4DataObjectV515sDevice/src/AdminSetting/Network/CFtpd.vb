@@ -74,14 +74,14 @@ Namespace AdminSetting.Network
 #Region "Methods"
 
         ''' <summary>
-        ''' FtpPrintPasswordChange is assigned, not copied, so this object and its copy share one
-        ''' instance. The string settings are independent.
+        ''' FtpPrintPasswordChange is copied through its own Copy, so no instance is shared.
+        ''' The string settings are independent.
         ''' </summary>
         Public Function Copy() As CFtpd
             Dim objCopy As New CFtpd
             With objCopy
                 .Enable = Me.Enable
-                .FtpPrintPasswordChange = Me.FtpPrintPasswordChange
+                .FtpPrintPasswordChange = Me.FtpPrintPasswordChange.Copy()
                 .PortCommandSecurity = Me.PortCommandSecurity
                 .CommandProhibition = Me.CommandProhibition
             End With

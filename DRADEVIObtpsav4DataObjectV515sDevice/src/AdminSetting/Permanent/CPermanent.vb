@@ -705,7 +705,7 @@ Namespace AdminSetting.Permanent
         ''' CBool.
         ''' </summary>
         Private myEnable As String = "False"
-        Private myCharSet As String = "CharSet_us_ascii"
+        Private myCharSet As String = CharSet_us_ascii
         ''' <summary>
         ''' The default resolution is the UltraSuperFine constant. The setter accepts any string
         ''' without checking it against the two constants.
