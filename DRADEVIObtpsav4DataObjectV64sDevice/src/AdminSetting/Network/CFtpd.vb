@@ -114,7 +114,7 @@ Namespace AdminSetting.Network
             Dim neworg As New CFtpd
             With neworg
                 .Enable = Me.Enable
-                .FtpPrintPasswordChange = Me.FtpPrintPasswordChange
+                .FtpPrintPasswordChange = Me.FtpPrintPasswordChange.Copy()
                 .PortCommandSecurity = Me.PortCommandSecurity
                 .CommandProhibition = Me.CommandProhibition
             End With
