@@ -63,7 +63,7 @@ Namespace AdminSetting.Network
 			Dim objInfo As New CFtpd
 			With objInfo
 				.Enable = Enable
-				.FtpPrintPasswordChange = FtpPrintPasswordChange
+				.FtpPrintPasswordChange = FtpPrintPasswordChange.Copy()
 				.PortCommandSecurity = PortCommandSecurity
 				.CommandProhibition = CommandProhibition
 			End With

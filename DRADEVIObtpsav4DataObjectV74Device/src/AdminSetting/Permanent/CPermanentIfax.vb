@@ -12,8 +12,8 @@ Namespace AdminSetting.Permanent
 		''' IsEnable raise an exception.
 		''' </summary>
 		Private myEnable As String = "False"
-		Private myCharSet As String = "CharSet_us_ascii"
-		Private myMaxResolutionSetting As String = "MaxResolutionSetting_SuperFine"
+		Private myCharSet As String = CharSet_us_ascii
+		Private myMaxResolutionSetting As String = MaxResolutionSetting_SuperFine
 		Private myMdnDsn As New CMdnDsn
 		''' <summary>
 		''' The file size is kept as text, so Equals compares it as a string: "0" and "00" differ.
