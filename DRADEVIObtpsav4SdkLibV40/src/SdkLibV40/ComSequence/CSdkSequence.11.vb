@@ -368,7 +368,7 @@ Partial Public MustInherit Class CSdkSequence
     ''' is checked with isSupportAbbr here, unlike the bulk delete.
     ''' </summary>
     Public Function DeleteProgramKey(ByVal pgList As CProgramKeyCollection) As Boolean
-        If Not Me.isSupportAbbr() Then
+        If Not Me.isSupportProgramKey() Then
             Return True
         End If
 
