@@ -472,7 +472,7 @@ Partial Public Class CMessageUtility
             End If
 
         Catch ex As Exception
-            'なし
+            Throw
         Finally
             xmlDoc = Nothing
             recordList = Nothing

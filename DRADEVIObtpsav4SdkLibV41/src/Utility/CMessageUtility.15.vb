@@ -204,10 +204,9 @@ Partial Public Class CMessageUtility
                 Return False
             End If
 
-            ' //Enable takes the first Enable element in the whole document, not one under
-            ' CertificateVerificationSetting. It has no guard, so a missing text node ends in the
-            ' Catch.
-            DeviceNetworkSetting.CertificateVerification.Enable = xmlDoc.SelectSingleNode("//Enable/text()").Value
+            ' Enable is read under CertificateVerificationSetting. It has no guard, so a missing
+            ' text node ends in the Catch.
+            DeviceNetworkSetting.CertificateVerification.Enable = xmlDoc.SelectSingleNode("//CertificateVerificationSetting/Enable/text()").Value
 
 
             If Not (xmlDoc.SelectSingleNode("//CertificateVerificationSetting/TimeOut/text()") Is Nothing) Then

@@ -80,9 +80,9 @@ Namespace Utility
         End Function
 
         ''' <summary>
-        ''' True means the reply has no Fault in the SOAP 1.1 envelope namespace. Any other
-        ''' well-formed reply counts as an acknowledgement, including one with a Fault in another
-        ''' namespace. Malformed XML throws from LoadXml.
+        ''' True means the reply has no Fault in the SOAP 1.1 envelope namespace and no unqualified
+        ''' Fault. Any other well-formed reply counts as an acknowledgement. Malformed XML throws
+        ''' from LoadXml.
         ''' </summary>
         Public Shared Function IsAck(ByVal xmlMessage As String, ByVal MessageNamespace As String) As Boolean
             Dim ackNode As XmlNode
@@ -96,7 +96,7 @@ Namespace Utility
             Try
                 ackNode = xmlDoc.SelectSingleNode("//env:Fault", nsmanager)
                 If ackNode Is Nothing Then
-                    ackNode = xmlDoc.SelectSingleNode("//env:Fault", nsmanager)
+                    ackNode = xmlDoc.SelectSingleNode("//Fault")
                 End If
                 If ackNode Is Nothing Then
                     Return True
@@ -198,17 +198,17 @@ Namespace Utility
                     ' faultcode and faultstring are unqualified children of the envelope Fault.
                     ' Result must be in MessageNamespace under the prefix m, while its own
                     ' children are unqualified.
-                    fault.faultcode = xmlDoc.SelectSingleNode("//env:Fault/faultcode/text()", nsmanager).Value
+                    fault.faultcode = faultNode.SelectSingleNode("faultcode/text()", nsmanager).Value
                     ' faultstring and ErrorDescription are optional and keep the CFault defaults
                     ' when absent.
-                    If xmlDoc.SelectSingleNode("//env:Fault/faultstring/text()", nsmanager) IsNot Nothing Then
-                        fault.faultstring = xmlDoc.SelectSingleNode("//env:Fault/faultstring/text()", nsmanager).Value
+                    If faultNode.SelectSingleNode("faultstring/text()", nsmanager) IsNot Nothing Then
+                        fault.faultstring = faultNode.SelectSingleNode("faultstring/text()", nsmanager).Value
                     End If
-                    fault.detail.Result.ResultInfo = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ResultInfo/text()", nsmanager).Value
-                    fault.detail.Result.FaultRequest = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/FaultRequest/text()", nsmanager).Value
-                    fault.detail.Result.ErrorDetails = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDetails/text()", nsmanager).Value
-                    If xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", nsmanager) IsNot Nothing Then
-                        fault.detail.Result.ErrorDescription = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", nsmanager).Value
+                    fault.detail.Result.ResultInfo = faultNode.SelectSingleNode("detail/m:Result/ResultInfo/text()", nsmanager).Value
+                    fault.detail.Result.FaultRequest = faultNode.SelectSingleNode("detail/m:Result/FaultRequest/text()", nsmanager).Value
+                    fault.detail.Result.ErrorDetails = faultNode.SelectSingleNode("detail/m:Result/ErrorDetails/text()", nsmanager).Value
+                    If faultNode.SelectSingleNode("detail/m:Result/ErrorDescription/text()", nsmanager) IsNot Nothing Then
+                        fault.detail.Result.ErrorDescription = faultNode.SelectSingleNode("detail/m:Result/ErrorDescription/text()", nsmanager).Value
                     End If
 
                     Return fault

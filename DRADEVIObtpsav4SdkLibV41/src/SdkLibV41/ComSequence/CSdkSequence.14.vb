@@ -35,7 +35,7 @@ Namespace SdkLibV41.ComSequence
 		Public Function DeleteProgramKey(ByVal pgList As CProgramKeyCollection) As Boolean
 			' An unsupported device counts as success, so callers cannot tell a skipped step from
 			' a completed one.
-			If isSupportAbbr() = False Then Return True
+			If isSupportProgramKey() = False Then Return True
 
 			Dim numOfLoop As Integer     '試行回数
 			Dim timeOut As Integer = 1000

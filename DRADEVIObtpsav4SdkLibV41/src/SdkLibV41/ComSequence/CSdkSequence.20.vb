@@ -582,6 +582,7 @@ Partial Public MustInherit Class CSdkSequence
                 log("DeletePackageData", True, GetMessageResource("ProgramKey"))
             Else
                 m_Fault = CMessageUtility.GetFault(m_Response, m_MessageNamespace)
+                GetOpenApiError()
                 log("DeletePackageData", False, GetMessageResource("ProgramKey"))
                 Return False
             End If
