@@ -170,7 +170,7 @@ Namespace Utility
                 End If
 
             Catch ex As Exception
-
+                Throw
             Finally
                 xmlDoc = Nothing
                 nodes = Nothing

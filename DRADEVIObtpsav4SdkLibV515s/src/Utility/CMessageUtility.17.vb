@@ -446,11 +446,13 @@ Partial Public Class CMessageUtility
             strXmlSerial = CXmlSerializeUtility.GetSerializedXml(target.SingleSignOnService, GetType(CSingleSignOnService), MessageNamespace)
             xmlDoc.LoadXml(strXmlSerial)
             nl = xmlDoc.SelectNodes("//SecurityContextList/SecurityContext")
-            ' With no SecurityContext, nl(0) throws and the method returns Nothing.
-            n = nl(0).ParentNode
-            xe = xmlDoc.CreateElement("ArraySize")
-            xe.InnerText = nl.Count.ToString
-            n.InsertBefore(xe, n.FirstChild)
+            ' ArraySize is added only when at least one SecurityContext element exists.
+            If nl.Count > 0 Then
+                n = nl(0).ParentNode
+                xe = xmlDoc.CreateElement("ArraySize")
+                xe.InnerText = nl.Count.ToString
+                n.InsertBefore(xe, n.FirstChild)
+            End If
             strXmlSerial = xmlDoc.InnerXml
             strXmlSerial &= CXmlSerializeUtility.GetSerializedXml(target, GetType(CSingleSignOnService), MessageNamespace)
 

@@ -552,7 +552,7 @@ Namespace Utility
                 End If
 
                 '「機器設定情報オブジェクト」の値設定
-                DeviceNetworkSetting.CertificateVerification.Enable = tempDoc.SelectSingleNode("//Enable/text()").Value
+                DeviceNetworkSetting.CertificateVerification.Enable = tempDoc.SelectSingleNode("//CertificateVerificationSetting/Enable/text()").Value
 
                 ' Absent fields keep their previous value. If a later step throws, fields already
                 ' set stay set and False is returned.

@@ -150,25 +150,24 @@ Namespace Utility
                 nsmgr.AddNamespace("m", MessageNamespace)
                 faultNode = xmlDoc.SelectSingleNode("//env:Fault", nsmgr)
                 If faultNode Is Nothing Then
-                    ' An unqualified Fault found here passes the check below. All later paths
-                    ' require env:Fault, though, so such a reply still ends in the catch and
-                    ' returns Nothing.
+                    ' An unqualified Fault found here passes the check below, and the later
+                    ' paths are read from the Fault found.
                     faultNode = xmlDoc.SelectSingleNode("//Fault")
                 End If
                 If faultNode Is Nothing Then
                     Return Nothing
                 End If
-                fault.faultcode = xmlDoc.SelectSingleNode("//env:Fault/faultcode/text()", nsmgr).Value
-                If xmlDoc.SelectSingleNode("//env:Fault/faultstring/text()", nsmgr) IsNot Nothing Then
-                    fault.faultstring = xmlDoc.SelectSingleNode("//env:Fault/faultstring/text()", nsmgr).Value
+                fault.faultcode = faultNode.SelectSingleNode("faultcode/text()", nsmgr).Value
+                If faultNode.SelectSingleNode("faultstring/text()", nsmgr) IsNot Nothing Then
+                    fault.faultstring = faultNode.SelectSingleNode("faultstring/text()", nsmgr).Value
                 End If
                 ' Result is matched in the message namespace, while its child elements are
                 ' unqualified.
-                fault.detail.Result.ResultInfo = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ResultInfo/text()", nsmgr).Value
-                fault.detail.Result.FaultRequest = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/FaultRequest/text()", nsmgr).Value
-                fault.detail.Result.ErrorDetails = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDetails/text()", nsmgr).Value
-                If xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", nsmgr) IsNot Nothing Then
-                    fault.detail.Result.ErrorDescription = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", nsmgr).Value
+                fault.detail.Result.ResultInfo = faultNode.SelectSingleNode("detail/m:Result/ResultInfo/text()", nsmgr).Value
+                fault.detail.Result.FaultRequest = faultNode.SelectSingleNode("detail/m:Result/FaultRequest/text()", nsmgr).Value
+                fault.detail.Result.ErrorDetails = faultNode.SelectSingleNode("detail/m:Result/ErrorDetails/text()", nsmgr).Value
+                If faultNode.SelectSingleNode("detail/m:Result/ErrorDescription/text()", nsmgr) IsNot Nothing Then
+                    fault.detail.Result.ErrorDescription = faultNode.SelectSingleNode("detail/m:Result/ErrorDescription/text()", nsmgr).Value
                 End If
                 Return fault
             Catch ex As Exception

@@ -32,9 +32,9 @@ Namespace SdkLibV515s.ComSequence
         Public Function DeleteProgramKey(ByVal pgList As DataObjectV515s.Device.Address.CProgramKeyCollection) As Boolean
             ' Deletes the given program keys one request at a time, in list order. It stops at the
             ' first reply that is not an ack, and keys already deleted stay deleted. The method is
-            ' gated on isSupportAbbr; when that is false, nothing is sent and the result is
+            ' gated on isSupportProgramKey; when that is false, nothing is sent and the result is
             ' success.
-            If isSupportAbbr() = False Then
+            If isSupportProgramKey() = False Then
                 Return True
             End If
 

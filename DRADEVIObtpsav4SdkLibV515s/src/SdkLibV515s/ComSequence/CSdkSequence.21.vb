@@ -754,6 +754,7 @@ Partial Public MustInherit Class CSdkSequence
             Else
                 'NAckなら
                 m_Fault = Utility.CMessageUtility.GetFault(sResponse, m_MessageNamespace)
+                GetOpenApiError()
                 log("DeletePackageData", False, GetMessageResource("ProgramKey"))
                 Return False
             End If

@@ -477,6 +477,7 @@ Namespace SdkLibV515s.ComSequence
                 ' The second TSI list is sent with the same request item, Tsi, but built by
                 ' GetTsi2SettingMessage. Positions must also line up with DeviceDataB02's
                 ' TsiConfiguration2 list.
+                strBody = "/" & m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Count
                 For i = 0 To m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Count - 1
                     If (m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Item(i).Equals(m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Item(i)) = False) Then
                         RaiseEvent NowExcutingStatus(strMsg & CStr(i + 1) & strBody)

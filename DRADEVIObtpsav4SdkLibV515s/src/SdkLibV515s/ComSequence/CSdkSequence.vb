@@ -642,19 +642,17 @@ Namespace SdkLibV515s.ComSequence
                 node = devXmlDoc.SelectSingleNode("//ab:Configuration", nsmgr)
                 If node IsNot Nothing Then
                     Dim nodeListVersion As XmlNodeList
-                    nodeListVersion = node.SelectNodes("//ab:Configuration/ab:SupportVersionList/ab:SupportVersion", nsmgr)
+                    nodeListVersion = node.SelectNodes("//ab:Configuration/ab:SupportVersionList/ab:SupportVersion/ab:OpenApiVersion/ab:ProtocolVersion", nsmgr)
                     Dim cntNodeVersion As Integer = 0
                     ' Entries are checked in document order, and the first one that is 5.0 or 4.2
                     ' wins. Other versions are skipped, and when nothing matches, the throw below
                     ' makes the method return False.
                     For Each nodeVersion As XmlNode In nodeListVersion
-                        ' Every XPath here starts with "//", so it searches the whole document
-                        ' rather than just the current SupportVersion node. Item(cntNodeVersion)
-                        ' therefore picks the Major that belongs to this loop position; the
-                        ' counter must go up on every pass that does not exit.
-                        Dim major As String = nodeVersion.SelectNodes("//ab:SupportVersion/ab:OpenApiVersion/ab:ProtocolVersion/ab:Major/text()", nsmgr).Item(cntNodeVersion).Value
+                        ' Each ProtocolVersion is read on its own, so Major and Minor come from
+                        ' the same entry. A missing element gives Nothing and matches no version.
+                        Dim major As String = If(nodeVersion.SelectSingleNode("ab:Major/text()", nsmgr) Is Nothing, Nothing, nodeVersion.SelectSingleNode("ab:Major/text()", nsmgr).Value)
                         If "5".Equals(major) Then
-                            Dim minor As String = nodeVersion.SelectNodes("//ab:SupportVersion/ab:OpenApiVersion/ab:ProtocolVersion/ab:Minor/text()", nsmgr).Item(cntNodeVersion).Value
+                            Dim minor As String = If(nodeVersion.SelectSingleNode("ab:Minor/text()", nsmgr) Is Nothing, Nothing, nodeVersion.SelectSingleNode("ab:Minor/text()", nsmgr).Value)
                             If "0".Equals(minor) Then
                                 bOK = True
                                 m_OapVersion.Major = Convert.ToInt16("5")
@@ -662,7 +660,7 @@ Namespace SdkLibV515s.ComSequence
                                 Exit For
                             End If
                         ElseIf "4".Equals(major) Then
-                            Dim minor As String = nodeVersion.SelectNodes("//ab:SupportVersion/ab:OpenApiVersion/ab:ProtocolVersion/ab:Minor/text()", nsmgr).Item(cntNodeVersion).Value
+                            Dim minor As String = If(nodeVersion.SelectSingleNode("ab:Minor/text()", nsmgr) Is Nothing, Nothing, nodeVersion.SelectSingleNode("ab:Minor/text()", nsmgr).Value)
                             If "2".Equals(minor) Then
                                 bOK = True
                                 m_OapVersion.Major = 4
