@@ -478,7 +478,7 @@ Namespace Utility
                 ' nothing to send.
                 Return ""
             Catch ex As Exception
-
+                Throw
             Finally
                 doc = Nothing
                 ndl = Nothing
@@ -488,9 +488,8 @@ Namespace Utility
                 cloneScan = Nothing
             End Try
 
-            ' Reached only when the Try fails. The catch is empty, so the serialized XML comes
-            ' back as it stood, possibly without every ArraySize and without the Setting-to-Info
-            ' rename.
+            ' Not reached: every path in the Try returns, and an exception is passed on to the
+            ' caller.
             Return resXml
 
         End Function

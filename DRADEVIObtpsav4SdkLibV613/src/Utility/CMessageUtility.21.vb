@@ -437,11 +437,13 @@ Partial Public Class CMessageUtility
 
 			' SecurityContext
 			nodelists = OneValueSetting.SelectNodes("//SecurityContextList/SecurityContext")
-			' As in the web service message, with no SecurityContext the function returns Nothing.
-			refNode = nodelists(0).ParentNode
-			insertElement = OneValueSetting.CreateElement("ArraySize")
-			insertElement.InnerText = nodelists.Count.ToString()
-			refNode.InsertBefore(insertElement, refNode.FirstChild)
+			' ArraySize is added only when at least one SecurityContext element exists.
+			If nodelists.Count > 0 Then
+				refNode = nodelists(0).ParentNode
+				insertElement = OneValueSetting.CreateElement("ArraySize")
+				insertElement.InnerText = nodelists.Count.ToString()
+				refNode.InsertBefore(insertElement, refNode.FirstChild)
+			End If
 
 			strXmlOut = OneValueSetting.InnerXml
 			strXmlOut &= CXmlSerializeUtility.GetSerializedXml(target, GetType(DataObjectV613.Device.AdminSetting.Network.CSingleSignOnService), MessageNamespace)

@@ -520,9 +520,9 @@ Namespace Utility
                 If RootNode Is Nothing Then
                     Return False
                 End If
-                ' The first Enable in the whole document is used, and a missing one ends in False
-                ' through the Catch.
-                DeviceNetworkSetting.CertificateVerification.Enable = xmlDoc1.SelectSingleNode("//Enable/text()").Value
+                ' The Enable of CertificateVerificationSetting is used, and a missing one ends in
+                ' False through the Catch.
+                DeviceNetworkSetting.CertificateVerification.Enable = xmlDoc1.SelectSingleNode("//CertificateVerificationSetting/Enable/text()").Value
                 ' Only fields present in the reply are copied. The rest keep their prior values.
                 If Not xmlDoc1.SelectSingleNode("//CertificateVerificationSetting/TimeOut/text()") Is Nothing Then
                     DeviceNetworkSetting.CertificateVerification.TimeOut = isNullStr(xmlDoc1.SelectSingleNode("//CertificateVerificationSetting/TimeOut/text()"))

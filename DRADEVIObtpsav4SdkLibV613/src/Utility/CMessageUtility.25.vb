@@ -62,8 +62,8 @@ Namespace Utility
         End Function
 
         ''' <summary>
-        ''' Fills DeviceNetworkSetting from a Network message. Malformed XML or a missing
-        ''' Pswc/Enable element throws to the caller, because nothing here catches. Returns True
+        ''' Fills DeviceNetworkSetting from a Network message. Malformed XML throws to the caller,
+        ''' because nothing here catches; a missing Pswc/Enable element returns False. Returns True
         ''' when there is no AndroidPanel element, leaving AndroidPanel unchanged.
         ''' </summary>
         Public Shared Function SetDeviceNetworkSetting_AndroidPanel(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef DeviceNetworkSetting As DRADEVIO.bt.psa.v4.DataObjectV613.Device.AdminSetting.CDeviceNetworkSetting) As Boolean
@@ -75,7 +75,11 @@ Namespace Utility
             oDoc.LoadXml(xmlMessage)
 
             ' The XPath queries carry no prefix, so they match only elements in no namespace.
-            DeviceNetworkSetting.PswcEnable = oDoc.SelectSingleNode("//Pswc/Enable").InnerText
+            Dim pswcEnableNode As System.Xml.XmlNode = oDoc.SelectSingleNode("//Pswc/Enable")
+            If (pswcEnableNode Is Nothing) Then
+                Return False
+            End If
+            DeviceNetworkSetting.PswcEnable = pswcEnableNode.InnerText
             nsm = New XmlNamespaceManager(oDoc.NameTable)
             nsm.AddNamespace("m", MessageNamespace)
 

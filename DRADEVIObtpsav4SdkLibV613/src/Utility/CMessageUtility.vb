@@ -220,19 +220,19 @@ Namespace Utility
                 fault = xml.SelectSingleNode("//env:Fault", nsmgr)
                 If fault Is Nothing Then fault = xml.SelectSingleNode("//Fault")
                 If fault Is Nothing Then Return Nothing
-                retVal.faultcode = xml.SelectSingleNode("//env:Fault/faultcode/text()", nsmgr).Value
+                retVal.faultcode = fault.SelectSingleNode("faultcode/text()", nsmgr).Value
                 ' faultstring and ErrorDescription are optional and keep the CFault defaults when
                 ' absent.
-                If xml.SelectSingleNode("//env:Fault/faultstring/text()", nsmgr) IsNot Nothing Then
-                    retVal.faultstring = xml.SelectSingleNode("//env:Fault/faultstring/text()", nsmgr).Value
+                If fault.SelectSingleNode("faultstring/text()", nsmgr) IsNot Nothing Then
+                    retVal.faultstring = fault.SelectSingleNode("faultstring/text()", nsmgr).Value
                 End If
                 ' Result must be in MessageNamespace, while the children of Fault and of Result
                 ' carry no namespace.
-                retVal.detail.Result.ResultInfo = xml.SelectSingleNode("//env:Fault/detail/m:Result/ResultInfo/text()", nsmgr).Value
-                retVal.detail.Result.FaultRequest = xml.SelectSingleNode("//env:Fault/detail/m:Result/FaultRequest/text()", nsmgr).Value
-                retVal.detail.Result.ErrorDetails = xml.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDetails/text()", nsmgr).Value
-                If xml.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", nsmgr) IsNot Nothing Then
-                    retVal.detail.Result.ErrorDescription = xml.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", nsmgr).Value
+                retVal.detail.Result.ResultInfo = fault.SelectSingleNode("detail/m:Result/ResultInfo/text()", nsmgr).Value
+                retVal.detail.Result.FaultRequest = fault.SelectSingleNode("detail/m:Result/FaultRequest/text()", nsmgr).Value
+                retVal.detail.Result.ErrorDetails = fault.SelectSingleNode("detail/m:Result/ErrorDetails/text()", nsmgr).Value
+                If fault.SelectSingleNode("detail/m:Result/ErrorDescription/text()", nsmgr) IsNot Nothing Then
+                    retVal.detail.Result.ErrorDescription = fault.SelectSingleNode("detail/m:Result/ErrorDescription/text()", nsmgr).Value
                 End If
                 Return retVal
             Catch ex As Exception

@@ -553,9 +553,9 @@ Namespace SdkLibV613.ComSequence
         ''' </history>
         Public Function DeleteProgramKey(ByVal pgList As CProgramKeyCollection, _
                                          ByRef bActiveJobChk As Boolean) As Boolean
-            ' Program key deletion is also gated on address book support. If that support is
+            ' Program key deletion is gated on program key support. If that support is
             ' missing, nothing is deleted and the call reports success.
-            If (Not isSupportAbbr()) Then Return True
+            If (Not isSupportProgramKey()) Then Return True
 
             Dim strReq As String
             Dim strRes As String

@@ -558,6 +558,7 @@ Namespace SdkLibV613.ComSequence
                     log("DeletePackageData", True, GetMessageResource("ProgramKey"))
                 Else
                     m_Fault = Utility.CMessageUtility.GetFault(sResponse, m_MessageNamespace)
+                    GetOpenApiError()
                     log("DeletePackageData", False, GetMessageResource("ProgramKey"))
                     Return False
                 End If
