@@ -228,6 +228,7 @@ Partial Public Class CMessageUtility
                 retXml = ""
             End If
         Catch ex As Exception
+            Throw
         Finally
             paramXML = Nothing
             nodes = Nothing

@@ -478,12 +478,13 @@ Partial Public Class CMessageUtility
 
             xmlNodeList = xmlDoc.SelectNodes("//SecurityContextList/SecurityContext")
 
-            ' As with ProxySetting, an empty SecurityContext list throws here and the method
-            ' returns Nothing.
-            xmlContainerNode = xmlNodeList(0).ParentNode
-            xmlElement = xmlDoc.CreateElement("ArraySize")
-            xmlElement.InnerText = xmlNodeList.Count.ToString
-            xmlContainerNode.InsertBefore(xmlElement, xmlContainerNode.FirstChild)
+            ' ArraySize is added only when at least one SecurityContext element exists.
+            If xmlNodeList.Count > 0 Then
+                xmlContainerNode = xmlNodeList(0).ParentNode
+                xmlElement = xmlDoc.CreateElement("ArraySize")
+                xmlElement.InnerText = xmlNodeList.Count.ToString
+                xmlContainerNode.InsertBefore(xmlElement, xmlContainerNode.FirstChild)
+            End If
             messageXml = xmlDoc.InnerXml
             messageXml += CXmlSerializeUtility.GetSerializedXml(target, GetType(DRADEVIO.bt.psa.v4.DataObjectV62.Device.AdminSetting.Network.CSingleSignOnService), MessageNamespace)
             result = messageXml

@@ -505,9 +505,9 @@ Namespace Utility
                     Return False
                 End If
 
-                ' The same first-Enable rule applies: CertificateVerificationSetting's Enable must
-                ' be the first Enable in the document. A missing Enable returns False.
-                DeviceNetworkSetting.CertificateVerification.Enable = xmlDoc.SelectSingleNode("//Enable/text()").Value
+                ' CertificateVerificationSetting's own Enable is read. A missing Enable returns
+                ' False.
+                DeviceNetworkSetting.CertificateVerification.Enable = xmlDoc.SelectSingleNode("//CertificateVerificationSetting/Enable/text()").Value
 
                 ' As with 802.1X, each optional value is copied only when its text node exists, so
                 ' absent elements keep existing values.

@@ -531,17 +531,21 @@ Namespace Utility
         End Function
 
         ''' <summary>
-        ''' Reads the Pswc flag and the whole AndroidPanel block from a reply. Returns False only
-        ''' when deserialization yields Nothing.
+        ''' Reads the Pswc flag and the whole AndroidPanel block from a reply. Returns False when
+        ''' Pswc/Enable is missing or deserialization yields Nothing.
         ''' </summary>
         Public Shared Function SetDeviceNetworkSetting_AndroidPanel(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef DeviceNetworkSetting As CDeviceNetworkSetting) As Boolean
 
             Dim oDoc As New XmlDocument
             oDoc.LoadXml(xmlMessage)
 
-            ' This has no Try. A reply without Pswc/Enable throws to the caller, as does malformed
-            ' XML.
-            DeviceNetworkSetting.PswcEnable = oDoc.SelectSingleNode("//Pswc/Enable").InnerText
+            ' This has no Try. Malformed XML throws to the caller; a reply without Pswc/Enable
+            ' returns False.
+            Dim pswcEnableNode As System.Xml.XmlNode = oDoc.SelectSingleNode("//Pswc/Enable")
+            If (pswcEnableNode Is Nothing) Then
+                Return False
+            End If
+            DeviceNetworkSetting.PswcEnable = pswcEnableNode.InnerText
 
             Dim nsm As New XmlNamespaceManager(oDoc.NameTable)
             nsm.AddNamespace("m", MessageNamespace)

@@ -105,11 +105,11 @@ Partial Public Class CMessageUtility
         ns.AddNamespace("env", NM_SOAP_ENV)
         Dim objNode As XmlNode
         Try
-            ' Any reply without a SOAP-envelope Fault counts as an acknowledgement. That includes
-            ' a reply with an empty body and one with only an unqualified Fault element.
+            ' Any reply without a SOAP-envelope Fault or an unqualified Fault counts as an
+            ' acknowledgement. That includes a reply with an empty body.
             objNode = obj.SelectSingleNode("//env:Fault", ns)
             If objNode Is Nothing Then
-                objNode = obj.SelectSingleNode("//env:Fault", ns)
+                objNode = obj.SelectSingleNode("//Fault")
             End If
             If objNode Is Nothing Then
                 Return True
@@ -202,18 +202,18 @@ Partial Public Class CMessageUtility
             ' faultcode, ResultInfo, FaultRequest and ErrorDetails are required. Reading Value on
             ' a missing node throws, and the catch returns Nothing, which discards the fields
             ' already set.
-            fault.faultcode = obj.SelectSingleNode("//env:Fault/faultcode/text()", ns).Value()
-            If obj.SelectSingleNode("//env:Fault/faultstring/text()", ns) IsNot Nothing Then
-                fault.faultstring = obj.SelectSingleNode("//env:Fault/faultstring/text()", ns).Value()
+            fault.faultcode = objNode.SelectSingleNode("faultcode/text()", ns).Value()
+            If objNode.SelectSingleNode("faultstring/text()", ns) IsNot Nothing Then
+                fault.faultstring = objNode.SelectSingleNode("faultstring/text()", ns).Value()
             End If
             ' Result is qualified with the message namespace, but its children are unqualified.
             ' faultcode and faultstring are likewise unqualified, as the SOAP 1.1 fault layout has
             ' them.
-            fault.detail.Result.ResultInfo = obj.SelectSingleNode("//env:Fault/detail/m:Result/ResultInfo/text()", ns).Value()
-            fault.detail.Result.FaultRequest = obj.SelectSingleNode("//env:Fault/detail/m:Result/FaultRequest/text()", ns).Value()
-            fault.detail.Result.ErrorDetails = obj.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDetails/text()", ns).Value()
-            If obj.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", ns) IsNot Nothing Then
-                fault.detail.Result.ErrorDescription = obj.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", ns).Value()
+            fault.detail.Result.ResultInfo = objNode.SelectSingleNode("detail/m:Result/ResultInfo/text()", ns).Value()
+            fault.detail.Result.FaultRequest = objNode.SelectSingleNode("detail/m:Result/FaultRequest/text()", ns).Value()
+            fault.detail.Result.ErrorDetails = objNode.SelectSingleNode("detail/m:Result/ErrorDetails/text()", ns).Value()
+            If objNode.SelectSingleNode("detail/m:Result/ErrorDescription/text()", ns) IsNot Nothing Then
+                fault.detail.Result.ErrorDescription = objNode.SelectSingleNode("detail/m:Result/ErrorDescription/text()", ns).Value()
             End If
 
             Return fault

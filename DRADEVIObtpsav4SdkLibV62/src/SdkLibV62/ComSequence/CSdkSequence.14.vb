@@ -534,7 +534,7 @@ Partial Public MustInherit Class CSdkSequence
 
         '<--[v4.1:No.83]
 
-        If Not Me.isSupportAbbr() Then
+        If Not Me.isSupportProgramKey() Then
             Return True
         End If
 

@@ -142,6 +142,7 @@ Namespace SdkLibV62.ComSequence
                     ' The fault is parsed only for a non-ack response. On success m_Fault keeps
                     ' its earlier value.
                     m_Fault = Utility.CMessageUtility.GetFault(mResponse, m_MessageNamespace)
+                    GetOpenApiError()
                     log("DeletePackageData", False, GetMessageResource("ProgramKey"))
                     Return False
 

@@ -693,6 +693,7 @@ Namespace SdkLibV62.ComSequence
                 ' The TsiConfiguration2 entries are sent only after every changed first-list entry
                 ' has been acknowledged. They use the Tsi2 builder but the same RequestItem Tsi,
                 ' and their progress numbering starts again from 1.
+                totalcount = "/" & m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Count
                 For i = 0 To m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Count - 1
                     '一つだけ比較しているが、機器はtsi件数分の全リストを更新しているため状態の再現には問題なし
                     If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList(i).Equals(m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList(i)) = False Then
