@@ -188,9 +188,8 @@ Namespace Utility
             Dim list As Xml.XmlNodeList = Nothing
             Dim parentNode As Xml.XmlNode = Nothing
             Dim newNode As Xml.XmlElement = Nothing
-            ' LoadXml runs before this Try, so a parse error reaches the caller. Any error raised
-            ' inside the Try is swallowed, and the serialized text from above is returned as it
-            ' stood.
+            ' LoadXml runs before this Try, so a parse error reaches the caller, as does any error
+            ' raised inside the Try.
             Try
                 ' SetArraySize
                 list = doc.SelectNodes("//ContentInfo")
@@ -239,7 +238,7 @@ Namespace Utility
                 End If
 
             Catch ex As Exception
-
+                Throw
             Finally
                 doc = Nothing
                 list = Nothing

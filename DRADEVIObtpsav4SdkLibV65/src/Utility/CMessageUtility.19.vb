@@ -480,12 +480,13 @@ Namespace Utility
                 doc.LoadXml(context)
 
                 nodeList = doc.SelectNodes("//SecurityContextList/SecurityContext")
-                ' With no SecurityContext element, nodeList(0) is Nothing, ParentNode throws and
-                ' the method returns Nothing.
-                sibling = nodeList(0).ParentNode
-                eleAttribute = doc.CreateElement("ArraySize")
-                eleAttribute.InnerText = nodeList.Count.ToString()
-                sibling.InsertBefore(eleAttribute, sibling.FirstChild)
+                ' ArraySize is added only when at least one SecurityContext element exists.
+                If nodeList.Count > 0 Then
+                    sibling = nodeList(0).ParentNode
+                    eleAttribute = doc.CreateElement("ArraySize")
+                    eleAttribute.InnerText = nodeList.Count.ToString()
+                    sibling.InsertBefore(eleAttribute, sibling.FirstChild)
+                End If
 
                 context = doc.InnerXml
                 context = context + CXmlSerializeUtility.GetSerializedXml(target, GetType(DataObjectV65.Device.AdminSetting.Network.CSingleSignOnService), MessageNamespace)

@@ -559,9 +559,9 @@ Partial Public Class CMessageUtility
                 Return False
             End If
 
-            ' This takes the first Enable text node anywhere in the document. If there is none,
+            ' This takes the Enable text node of CertificateVerificationSetting. If there is none,
             ' the method returns False before any other field is set.
-            DeviceNetworkSetting.CertificateVerification.Enable = xml.SelectSingleNode("//Enable/text()").Value
+            DeviceNetworkSetting.CertificateVerification.Enable = xml.SelectSingleNode("//CertificateVerificationSetting/Enable/text()").Value
             ' Fields whose text node is absent keep their previous values.
             If xml.SelectSingleNode("//CertificateVerificationSetting/TimeOut/text()") IsNot Nothing Then
                 DeviceNetworkSetting.CertificateVerification.TimeOut = isNullStr(xml.SelectSingleNode("//CertificateVerificationSetting/TimeOut/text()"))

@@ -504,14 +504,16 @@ Partial Public Class CMessageUtility
         Dim xmlDocument As New Xml.XmlDocument
 
         xmlDocument.XmlResolver = Nothing
-        ' There is no Try here: a parse error, a missing Pswc node or a deserialization failure
-        ' raises to the caller.
+        ' There is no Try here: a parse error or a deserialization failure raises to the caller.
         xmlDocument.LoadXml(xmlMessage)
 
-        ' Pswc/Enable must be present; if SelectSingleNode finds nothing, reading InnerText
-        ' throws. It is assigned before AndroidPanel is read, so it stays updated even when False
-        ' is returned.
-        DeviceNetworkSetting.PswcEnable = xmlDocument.SelectSingleNode("//Pswc/Enable").InnerText
+        ' Without Pswc/Enable, False is returned. It is assigned before AndroidPanel is read, so
+        ' it stays updated even when False is returned later.
+        Dim pswcEnableNode As System.Xml.XmlNode = xmlDocument.SelectSingleNode("//Pswc/Enable")
+        If (pswcEnableNode Is Nothing) Then
+            Return False
+        End If
+        DeviceNetworkSetting.PswcEnable = pswcEnableNode.InnerText
 
         Dim nsm As New Xml.XmlNamespaceManager(xmlDocument.NameTable)
 

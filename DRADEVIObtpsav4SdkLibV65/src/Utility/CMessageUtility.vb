@@ -152,7 +152,7 @@ Partial Public Class CMessageUtility
             faultnode = xmlDoc.SelectSingleNode("//env:Fault", xmlNsmgr)
             If faultnode Is Nothing Then
                 ' A Fault found only in no namespace passes this check. The fields below are read
-                ' under env:Fault, though, so such a reply ends in the Catch and yields Nothing.
+                ' from the Fault found.
                 faultnode = xmlDoc.SelectSingleNode("//Fault")
             End If
             If faultnode Is Nothing Then
@@ -160,19 +160,19 @@ Partial Public Class CMessageUtility
             End If
             ' faultcode is required. Calling .Value on a missing node throws, and the method
             ' returns Nothing.
-            fault.faultcode = xmlDoc.SelectSingleNode("//env:Fault/faultcode/text()", xmlNsmgr).Value
+            fault.faultcode = faultnode.SelectSingleNode("faultcode/text()", xmlNsmgr).Value
             ' faultstring is optional and stays at CFault's default when absent.
-            If xmlDoc.SelectSingleNode("//env:Fault/faultstring/text()", xmlNsmgr) IsNot Nothing Then
-                fault.faultstring = xmlDoc.SelectSingleNode("//env:Fault/faultstring/text()", xmlNsmgr).Value
+            If faultnode.SelectSingleNode("faultstring/text()", xmlNsmgr) IsNot Nothing Then
+                fault.faultstring = faultnode.SelectSingleNode("faultstring/text()", xmlNsmgr).Value
             End If
             ' Result must be in MessageNamespace, while ResultInfo, FaultRequest and ErrorDetails
             ' must be in no namespace. All three are required.
-            fault.detail.Result.ResultInfo = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ResultInfo/text()", xmlNsmgr).Value
-            fault.detail.Result.FaultRequest = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/FaultRequest/text()", xmlNsmgr).Value
-            fault.detail.Result.ErrorDetails = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDetails/text()", xmlNsmgr).Value
+            fault.detail.Result.ResultInfo = faultnode.SelectSingleNode("detail/m:Result/ResultInfo/text()", xmlNsmgr).Value
+            fault.detail.Result.FaultRequest = faultnode.SelectSingleNode("detail/m:Result/FaultRequest/text()", xmlNsmgr).Value
+            fault.detail.Result.ErrorDetails = faultnode.SelectSingleNode("detail/m:Result/ErrorDetails/text()", xmlNsmgr).Value
             ' ErrorDescription is the only optional detail field.
-            If xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", xmlNsmgr) IsNot Nothing Then
-                fault.detail.Result.ErrorDescription = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", xmlNsmgr).Value
+            If faultnode.SelectSingleNode("detail/m:Result/ErrorDescription/text()", xmlNsmgr) IsNot Nothing Then
+                fault.detail.Result.ErrorDescription = faultnode.SelectSingleNode("detail/m:Result/ErrorDescription/text()", xmlNsmgr).Value
             End If
             Return fault
         Catch ex As Exception

@@ -107,7 +107,7 @@ Partial Public MustInherit Class CSdkSequence
     ''' <returns>成功(True)／失敗(False)</returns>
     Public Function DeleteProgramKey(ByVal pgList As CProgramKeyCollection) As Boolean
 
-        If Not isSupportAbbr() Then
+        If Not isSupportProgramKey() Then
             Return True
         End If
 

@@ -99,13 +99,12 @@ Namespace SdkLibV65.ComSequence
                     Dim Numver65 As Integer = 0
                     Dim itemvalue65 As String
                     Dim descValue As String
-                    For Each Child As XmlNode In value.SelectNodes("//ab:Configuration/ab:SupportVersionList/ab:SupportVersion", nsmgr)
-                        ' The XPath starts with "//", so it searches the whole document rather
-                        ' than only Child. Numver65 picks the match at the same position as Child,
-                        ' so it must go up by exactly one per loop pass.
-                        itemvalue65 = Child.SelectNodes("//ab:SupportVersion/ab:OpenApiVersion/ab:ProtocolVersion/ab:Major/text()", nsmgr).Item(Numver65).Value
+                    For Each Child As XmlNode In value.SelectNodes("//ab:Configuration/ab:SupportVersionList/ab:SupportVersion/ab:OpenApiVersion/ab:ProtocolVersion", nsmgr)
+                        ' Each ProtocolVersion is read on its own, so Major and Minor come from
+                        ' the same entry. A missing element gives Nothing and matches no version.
+                        itemvalue65 = If(Child.SelectSingleNode("ab:Major/text()", nsmgr) Is Nothing, Nothing, Child.SelectSingleNode("ab:Major/text()", nsmgr).Value)
                         If ("6".Equals(itemvalue65)) Then
-                            descValue = Child.SelectNodes("//ab:SupportVersion/ab:OpenApiVersion/ab:ProtocolVersion/ab:Minor/text()", nsmgr).Item(Numver65).Value
+                            descValue = If(Child.SelectSingleNode("ab:Minor/text()", nsmgr) Is Nothing, Nothing, Child.SelectSingleNode("ab:Minor/text()", nsmgr).Value)
                             If ("5".Equals(descValue)) Then
                                 IsExistV65 = True
                                 m_OapVersion.Major = Convert.ToInt16("6")

@@ -602,6 +602,7 @@ Namespace SdkLibV65.ComSequence
                     Me.log("DeletePackageData", True, GetMessageResource("ProgramKey"))
                 Else
                     Me.m_Fault = CMessageUtility.GetFault(rpkgsetinfo, Me.m_MessageNamespace)
+                    Me.GetOpenApiError()
                     '(失敗）
                     Me.log("DeletePackageData", False, GetMessageResource("ProgramKey"))
                     Return False

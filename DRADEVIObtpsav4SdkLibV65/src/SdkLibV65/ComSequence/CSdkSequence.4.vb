@@ -667,8 +667,7 @@ Namespace SdkLibV65.ComSequence
             ' Progress text is the resource message, the 1-based index, then "/" and the count.
             ' Example: for the third entry of ten the message ends in "3/10".
             Dim resourceStr As String = CResourceUtility.GetResourceMessage("WriteTsiSettingMsg")
-            ' Built from TsiList.Count only, so the second loop also shows TsiList's count as its
-            ' total.
+            ' Built from TsiList.Count; the second loop sets its own list's count.
             Dim counterStr As String = "/" & m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiList.Count
             Try
                 ' DeviceDataB02 must hold at least as many entries at the same indexes. A shorter
@@ -718,10 +717,9 @@ Namespace SdkLibV65.ComSequence
 
                 ' This pass uses GetTsi2SettingMessage and compares by index in the same way,
                 ' against DeviceDataB02's TsiConfiguration2 list.
+                counterStr = "/" & m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Count
                 For i = 0 To m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Count - 1
                     If Not m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList(i).Equals(m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList(i)) Then
-                        ' counterStr still carries TsiList's count here, so the total shown is
-                        ' that list's size.
                         RaiseEvent NowExcutingStatus(resourceStr & (i + 1) & counterStr)
                         Dim xmlTsiSetting As String = CMessageUtility.GetTsi2SettingMessage(m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList(i), _
                                                                             m_MessageNamespace)
