@@ -228,8 +228,8 @@ Namespace Utility
             Dim significanceList As XmlNodeList = Nothing
             Dim xmlSigDoc As XmlDocument = New XmlDocument()
             xmlSigDoc.PreserveWhitespace = True
-            ' LoadXml sits outside the Try, so serialized text that fails to parse throws to the
-            ' caller instead of being swallowed.
+            ' LoadXml sits outside the Try; serialized text that fails to parse throws to the
+            ' caller, as errors inside the Try do.
             xmlSigDoc.LoadXml(strSignificanceScanSettingMessage)
             Dim xmlSigNsm As XmlNamespaceManager = New XmlNamespaceManager(xmlSigDoc.NameTable)
             xmlSigNsm.AddNamespace("m", MessageNamespace)
@@ -299,7 +299,7 @@ Namespace Utility
                 End If
 
             Catch ex As Exception
-
+                Throw
             Finally
                 xmlSigDoc = Nothing
                 significanceList = Nothing

@@ -509,14 +509,15 @@ Partial Public Class CMessageUtility
 
             xml.LoadXml(serializedSingleSignOnService)
 
-            ' At least one SecurityContext is required. With none, nodes(0) throws and Nothing is
-            ' returned.
             nodes = xml.SelectNodes("//SecurityContextList/SecurityContext")
-            parentNode = nodes(0).ParentNode
-            v = xml.CreateElement("ArraySize")
-            v.InnerText = nodes.Count.ToString
+            ' ArraySize is added only when at least one SecurityContext element exists.
+            If nodes.Count > 0 Then
+                parentNode = nodes(0).ParentNode
+                v = xml.CreateElement("ArraySize")
+                v.InnerText = nodes.Count.ToString
 
-            parentNode.InsertBefore(v, parentNode.FirstChild)
+                parentNode.InsertBefore(v, parentNode.FirstChild)
+            End If
 
             serializedSingleSignOnService = xml.InnerXml
 

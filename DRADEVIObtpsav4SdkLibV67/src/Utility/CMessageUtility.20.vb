@@ -644,9 +644,8 @@ Partial Public Class CMessageUtility
         ' CertificateVerificationSettingの取得
         Dim xNode As XmlNode
         Try
-            ' As in the Ieee8021x reader, "//Enable/text()" below takes the first Enable anywhere
-            ' in the document. The Proxy paths are not scoped under CertificateVerificationSetting
-            ' either.
+            ' Enable below is read under CertificateVerificationSetting. The Proxy paths are not
+            ' scoped under it.
             xNode = xmlDoc.SelectSingleNode("//CertificateVerificationSetting")
             If xNode Is Nothing Then
                 Return False
@@ -655,7 +654,7 @@ Partial Public Class CMessageUtility
             '
             '  ネットワークの証明書操作
             '
-            DeviceNetworkSetting.CertificateVerification.Enable = xmlDoc.SelectSingleNode("//Enable/text()").Value
+            DeviceNetworkSetting.CertificateVerification.Enable = xmlDoc.SelectSingleNode("//CertificateVerificationSetting/Enable/text()").Value
             ' A missing or empty element keeps the current value of that field.
             If xmlDoc.SelectSingleNode("//CertificateVerificationSetting/TimeOut/text()") IsNot Nothing Then
                 DeviceNetworkSetting.CertificateVerification.TimeOut = isNullStr(xmlDoc.SelectSingleNode("//CertificateVerificationSetting/TimeOut/text()"))

@@ -612,9 +612,12 @@ Partial Public Class CMessageUtility
         Dim ResultDoc As New System.Xml.XmlDocument
         ResultDoc.XmlResolver = Nothing
         ResultDoc.LoadXml(xmlMessage)
-        ' Pswc/Enable must be present. Without it, reading InnerText throws to the caller because
-        ' there is no Try here. It is read before the AndroidPanel section.
-        DeviceNetworkSetting.PswcEnable = ResultDoc.SelectSingleNode("//Pswc/Enable").InnerText
+        ' Without Pswc/Enable, False is returned. It is read before the AndroidPanel section.
+        Dim pswcEnableNode As System.Xml.XmlNode = ResultDoc.SelectSingleNode("//Pswc/Enable")
+        If (pswcEnableNode Is Nothing) Then
+            Return False
+        End If
+        DeviceNetworkSetting.PswcEnable = pswcEnableNode.InnerText
         Dim nsmgr As XmlNamespaceManager = New XmlNamespaceManager(ResultDoc.NameTable)
         nsmgr.AddNamespace("m", MessageNamespace)
         ' A reply without AndroidPanel returns True and keeps the existing AndroidPanel object.

@@ -214,22 +214,21 @@ Namespace Utility
                     Return Nothing ' ノードが存在しなければNothin
                 End If
 
-                ' faultcode, ResultInfo, FaultRequest and ErrorDetails are required under
-                ' env:Fault. If any is missing, the Value access throws and the catch returns
-                ' Nothing, the same result as for a non-fault reply. This includes a Fault found
-                ' only without a namespace.
-                fault.faultcode = doc.SelectSingleNode("//env:Fault/faultcode/text()", nsmgr).Value
+                ' faultcode, ResultInfo, FaultRequest and ErrorDetails are required under the
+                ' Fault found. If any is missing, the Value access throws and the catch returns
+                ' Nothing, the same result as for a non-fault reply.
+                fault.faultcode = node.SelectSingleNode("faultcode/text()", nsmgr).Value
                 ' faultstring and ErrorDescription are optional and are left unset when absent.
-                If doc.SelectSingleNode("//env:Fault/faultstring/text()", nsmgr) IsNot Nothing Then
-                    fault.faultstring = doc.SelectSingleNode("//env:Fault/faultstring/text()", nsmgr).Value
+                If node.SelectSingleNode("faultstring/text()", nsmgr) IsNot Nothing Then
+                    fault.faultstring = node.SelectSingleNode("faultstring/text()", nsmgr).Value
                 End If
                 ' Result is looked up in the message namespace (m), while its child elements are
                 ' in no namespace.
-                fault.detail.Result.ResultInfo = doc.SelectSingleNode("//env:Fault/detail/m:Result/ResultInfo/text()", nsmgr).Value
-                fault.detail.Result.FaultRequest = doc.SelectSingleNode("//env:Fault/detail/m:Result/FaultRequest/text()", nsmgr).Value
-                fault.detail.Result.ErrorDetails = doc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDetails/text()", nsmgr).Value
-                If doc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", nsmgr) IsNot Nothing Then
-                    fault.detail.Result.ErrorDescription = doc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDescription/text()", nsmgr).Value
+                fault.detail.Result.ResultInfo = node.SelectSingleNode("detail/m:Result/ResultInfo/text()", nsmgr).Value
+                fault.detail.Result.FaultRequest = node.SelectSingleNode("detail/m:Result/FaultRequest/text()", nsmgr).Value
+                fault.detail.Result.ErrorDetails = node.SelectSingleNode("detail/m:Result/ErrorDetails/text()", nsmgr).Value
+                If node.SelectSingleNode("detail/m:Result/ErrorDescription/text()", nsmgr) IsNot Nothing Then
+                    fault.detail.Result.ErrorDescription = node.SelectSingleNode("detail/m:Result/ErrorDescription/text()", nsmgr).Value
                 End If
             Catch ex As Exception
                 Dim node As XmlNode = Nothing

@@ -361,8 +361,8 @@ Namespace SdkLibV67.ComSequence
         ''' </summary>
         ''' <param name="pgList"></param>
         Public Function DeleteProgramKey(ByVal pgList As CProgramKeyCollection) As Boolean
-            ' This method is gated on abbreviation support, not on program key support.
-            If (Not isSupportAbbr()) Then
+            ' This method is gated on program key support.
+            If (Not isSupportProgramKey()) Then
                 Return True
             End If
             Const STARTNO As Integer = 0

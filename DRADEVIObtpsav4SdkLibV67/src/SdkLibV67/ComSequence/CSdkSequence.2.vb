@@ -229,20 +229,16 @@ Namespace SdkLibV67.ComSequence
                 n = doc.SelectSingleNode("//ab:Configuration", nsmgr)
                 If (Not n Is Nothing) Then
                     Dim idx As Integer = 0
-                    Dim nList As XmlNodeList = n.SelectNodes("//ab:Configuration/ab:SupportVersionList/ab:SupportVersion", nsmgr)
+                    Dim nList As XmlNodeList = n.SelectNodes("//ab:Configuration/ab:SupportVersionList/ab:SupportVersion/ab:OpenApiVersion/ab:ProtocolVersion", nsmgr)
                     ' Exit For stops at the first 6.7 entry, so later entries are never read.
                     For Each nNode As XmlNode In nList
 
-                        ' Paths that start with "//" search the whole document, not just nNode, so
-                        ' Item(idx) picks the idx-th Major in the document. idx must advance in
-                        ' step with the loop, and the pairing holds only while every
-                        ' SupportVersion carries exactly one Major and one Minor.
-                        Dim Major As String = nNode.SelectNodes("//ab:SupportVersion/ab:OpenApiVersion/ab:ProtocolVersion/ab:Major/text()", nsmgr).Item(idx).Value
+                        ' Each ProtocolVersion is read on its own, so Major and Minor come from
+                        ' the same entry. A missing element gives Nothing and matches no version.
+                        Dim Major As String = If(nNode.SelectSingleNode("ab:Major/text()", nsmgr) Is Nothing, Nothing, nNode.SelectSingleNode("ab:Major/text()", nsmgr).Value)
                         If ("6").Equals(Major) Then
 
-                            ' This uses the same whole-document index, so Minor is paired with
-                            ' Major by position, not by parent element.
-                            Dim Minor As String = nNode.SelectNodes("//ab:SupportVersion/ab:OpenApiVersion/ab:ProtocolVersion/ab:Minor/text()", nsmgr).Item(idx).Value
+                            Dim Minor As String = If(nNode.SelectSingleNode("ab:Minor/text()", nsmgr) Is Nothing, Nothing, nNode.SelectSingleNode("ab:Minor/text()", nsmgr).Value)
                             If ("7").Equals(Minor) Then
 
                                 bflg = True

@@ -720,6 +720,7 @@ Namespace SdkLibV67.ComSequence
 					log("DeletePackageData", True, GetMessageResource("ProgramKey"))
 				Else
 					m_Fault = CMessageUtility.GetFault(ackMSG, m_MessageNamespace)
+					GetOpenApiError()
 					log("DeletePackageData", False, GetMessageResource("ProgramKey"))
 					Return False
 				End If

@@ -66,6 +66,7 @@ Namespace SdkLibV67.ComSequence
 
                 '' TSI2設定
 
+                footer = "/" + (m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Count).ToString
                 For idx = 0 To m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList.Count - 1
                     ' Same per-index comparison as the first list, for the second TSI
                     ' configuration. It runs only after every entry of the first list was
