@@ -36,4 +36,25 @@ Public Class Thm3Ph10ConvertTests
         Assert.Equal("Accounting", backTracks(0).TrackSetting.TrackName)
     End Sub
 
+    <Fact>
+    Public Sub UsersMovedEitherWayFillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
+        ' Two users to move, one free slot, the start on it: the first user fills it.
+        Dim v40Data As V40.CDeviceData = V40ConvertTests.NewV40Data()
+        Dim tracks As Thm3.Auth.Data.CTrackDataCollection = V40ToThm3Ph10.Auth.CTrack.CreateCollection(v40Data.Authentication.TrackCollection)
+        Dim users As Thm3.Auth.Data.CUserDataCollection = V40ToThm3Ph10.Auth.CUser.CreateCollection(v40Data.Authentication.UserCollection, tracks)
+
+        Dim v40Users As New V40.UserAuth.CUserInfoCollection
+        v40Users.Add(New V40.UserAuth.CUserInfo With {.EditFlag = V40.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, Thm3Ph10ToV40.Auth.CUser.MoveCollection(users, v40Users, 0))
+        Assert.Equal("alice", v40Users(0).AuthUserSetting.UserName)
+
+        For Each user As V40.UserAuth.CUserInfo In v40Data.Authentication.UserCollection
+            user.EditFlag = V40.Common.CEnumDefine.EEditFlag.Modified
+        Next
+        Dim slots As New Thm3.Auth.Data.CUserDataCollection
+        slots.Add(New Thm3.Auth.Data.Info.CUserInfo With {.EditFlag = DRADEVIO.bt.psa.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.NotRegistered})
+        Assert.Equal(1, V40ToThm3Ph10.Auth.CUser.MoveCollection(v40Data.Authentication.UserCollection, slots, 0, tracks))
+        Assert.Equal("alice", slots(0).UserName)
+    End Sub
+
 End Class

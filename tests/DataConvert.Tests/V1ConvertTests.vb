@@ -139,4 +139,40 @@ Public Class V1ConvertTests
         Assert.Equal(V1Flag.Add, v1Users(0).EditFlag)
     End Sub
 
+    <Fact>
+    Public Sub TigrisUsersMovedToV2FillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
+        ' Two named accounts, one free slot, the start on it: the first account fills it.
+        Dim tigrisUsers As New DRADEVIO.PSA.Tigris.Auth.Data.CUserDataCollection
+        tigrisUsers.Add(New DRADEVIO.PSA.Tigris.Auth.Data.Info.CUserInfo With {.UserName = "alice"})
+        tigrisUsers.Add(New DRADEVIO.PSA.Tigris.Auth.Data.Info.CUserInfo With {.UserName = "bob"})
+        Dim v2Users As New V2.UserAuth.CUserInfoCollection
+        v2Users.Add(New V2.UserAuth.CUserInfo With {.EditFlag = V2.Common.CEnumDefine.EEditFlag.Modified})
+        v2Users.Add(New V2.UserAuth.CUserInfo With {.EditFlag = V2.Common.CEnumDefine.EEditFlag.NotRegistered})
+
+        Assert.Equal(1, DRADEVIO.bt.psa.v2.DataConvert.TigrisToUnity.V1toV2.Auth.CUser.MoveCollection(tigrisUsers, v2Users, 1))
+        Assert.Equal("alice", v2Users(1).AuthUserSetting.UserName)
+    End Sub
+
+    <Fact>
+    Public Sub UserPrintLargeCountersGoToV2FromThePrintCounters()
+        Dim user As V1User.Info.UserInfo = NewUser()
+        user.AuthCounter.PrintCounterInfo.LargeSizeCounterInfo.BwCounter = "5"
+        user.AuthCounter.CopyCounterInfo.LargeSizeCounterInfo.BwCounter = "9"
+
+        Dim v2Users As V2.UserAuth.CUserInfoCollection = V1toV2.UserAuth.CUser.CreateCollection(New V1User.UserInfoDataCollection From {user}, True)
+
+        Assert.Equal("5", v2Users(0).AuthCounter.PrintCounterList.GetCounterValue("BwLarge"))
+        Assert.Equal("9", v2Users(0).AuthCounter.CopyCounterList.GetCounterValue("BwLarge"))
+    End Sub
+
+    <Fact>
+    Public Sub ServerFaxSendLimitGoesToV2AndBack()
+        Dim setting As New V1User.Info.AuthSetting
+        setting.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend = "False"
+
+        Dim back As V1User.Info.AuthSetting = V2toV1.UserAuth.CAuth.ConvertItem(V1toV2.UserAuth.CAuth.ConvertItem(setting))
+
+        Assert.Equal("False", back.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend)
+    End Sub
+
 End Class

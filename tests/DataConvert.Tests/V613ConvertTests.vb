@@ -36,4 +36,34 @@ Public Class V613ConvertTests
         Assert.Equal("Accounting", v20Data.Authentication.TrackCollection(0).TrackSetting.TrackName)
     End Sub
 
+    <Fact>
+    Public Sub V20UserMoveGivesTheOtherFunctionLimitToTheSlotsItFills()
+        ' alice and bob (both Appended, "other functions" allowed) onto a V6.1.3 list whose slots
+        ' are entries 1 and 2; entry 0 is no slot and stays as it was.
+        Dim v20Users As V20.UserAuth.CUserInfoCollection = V23ConvertTests.NewV20Data().Authentication.UserCollection
+        For Each user As V20.UserAuth.CUserInfo In v20Users
+            user.AuthUserSetting.FunctionLimit.IsEnableOther = True
+        Next
+        Dim users As New V613.UserAuth.CUserInfoCollection
+        users.Add(New V613.UserAuth.CUserInfo With {.EditFlag = V613.Common.CEnumDefine.EEditFlag.Registered})
+        users.Add(New V613.UserAuth.CUserInfo With {.EditFlag = V613.Common.CEnumDefine.EEditFlag.Appended})
+        users.Add(New V613.UserAuth.CUserInfo With {.EditFlag = V613.Common.CEnumDefine.EEditFlag.Appended})
+
+        Assert.Equal(2, V20toV613.UserAuth.CUser.MoveCollection(v20Users, users, 0, New CAppOption))
+        Assert.Equal("bob", users(2).AuthUserSetting.UserName)
+        Assert.True(users(2).AuthUserSetting.FunctionLimit.IsEnableScanToUsb)
+        Assert.True(users(1).AuthUserSetting.FunctionLimit.IsEnableAuthDevice)
+        Assert.False(users(0).AuthUserSetting.FunctionLimit.IsEnableScanToUsb)
+    End Sub
+
+    <Fact>
+    Public Sub AbbrMoveFillsAStartOnTheLastSlotAndStopsWhenTheSlotsRunOut()
+        ' The three V4.0 abbreviations onto a V6.1.3 list whose one slot is also its last entry.
+        Dim abbrs As New V613.Address.CAbbrCollection
+        abbrs.Add(New V613.Address.CAbbr With {.EditFlag = V613.Common.CEnumDefine.EEditFlag.Add})
+
+        Assert.Equal(1, V40toV613.Address.CAbbr.MoveCollection(V40ConvertTests.NewV40Data().Address.AbbrCollection, abbrs, 0))
+        Assert.Equal("Sales", abbrs(0).Name)
+    End Sub
+
 End Class
