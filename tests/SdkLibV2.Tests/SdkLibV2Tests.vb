@@ -109,4 +109,16 @@ Public Class SdkLibV2Tests
         Assert.Equal({"Sales", "Service desk", "Accounts"}, names)
     End Sub
 
+    <Fact>
+    Public Sub BulkCopyWriteRefusedAtLoginEndsTheTask()
+        ' The bulk copy (as plug-in 083 runs it) to a device that refuses the administrator password:
+        ' the host waits for TaskEnd to close its progress.
+        Dim task As New DRADEVIO.bt.psa.v2.SdkLib.ExecutableTask.CBulkCopyWriteTask(m_Folder, "bulkcopy.log", m_Folder, "")
+        Dim ended As Boolean = False
+        AddHandler task.TaskEnd, Sub() ended = True
+        task.ExecuteBulkCopyWrite(MakeDeviceInfo("wrong"))
+        Assert.Equal(CSdkSequence.ESDKLIBERROR.LOGIN, task.LastError)
+        Assert.True(ended)
+    End Sub
+
 End Class
