@@ -88,4 +88,42 @@ Public Class SdkLibV521Tests
         Assert.False(level.Equals(edited))
     End Sub
 
+    <Fact>
+    Public Sub IdAndPasswordListLeavesTheDeviceEntryItComparesWithAsItWas()
+        ' An edited user whose name changed goes on the ID&PW list, and the device's entry
+        ' (DeviceDataB02) keeps its card data for the IC card lists that compare with it.
+        Dim mfp As New CDevice
+        Dim stored As New Device.UserAuth.CUserInfo
+        stored.AuthUserSetting.AuthNo = "5"
+        stored.AuthUserSetting.UserName = "carol"
+        stored.AuthUserSetting.CardAuthData = "0123"
+        mfp.DeviceDataB02.Authentication.UserCollection.Add(stored)
+        Dim edited As Device.UserAuth.CUserInfo = stored.Copy()
+        edited.AuthUserSetting.UserName = "caroline"
+        edited.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
+        mfp.DeviceData.Authentication.UserCollection.Add(edited)
+
+        Assert.Equal(1, DRADEVIO.bt.psa.v4.SdkLibV521.Converter.CAuthDataUtility.CreateRegistUserListOmitIcCard(mfp).Count)
+        Assert.Equal("0123", mfp.DeviceDataB02.Authentication.UserCollection.Item(0).AuthUserSetting.CardAuthData)
+    End Sub
+
+    <Fact>
+    Public Sub RepliesAreReadFromTheirOwnElementsAndFaultsWithoutNamespace()
+        Dim faultReply As String = "<Envelope><Body><Fault><faultcode>Client</faultcode><detail><m:Result xmlns:m=""urn:m""><ResultInfo>Error</ResultInfo><FaultRequest>R</FaultRequest><ErrorDetails>Locked</ErrorDetails></m:Result></detail></Fault></Body></Envelope>"
+        Assert.False(DRADEVIO.bt.psa.v4.Utility.CMessageUtility.IsAck(faultReply, "urn:m"))
+        Dim fault = DRADEVIO.bt.psa.v4.Utility.CMessageUtility.GetFault(faultReply, "urn:m")
+        Assert.Equal("Client Locked", fault.faultcode & " " & fault.detail.Result.ErrorDetails)
+
+        Dim network As New Device.AdminSetting.CDeviceNetworkSetting
+        Assert.True(DRADEVIO.bt.psa.v4.Utility.CMessageUtility.SetCertificateVerificationSettingEnable("<Network><UserAuthenticationSetting><Enable>On</Enable></UserAuthenticationSetting><CertificateVerificationSetting><Enable>Off</Enable></CertificateVerificationSetting></Network>", "urn:m", network))
+        Assert.Equal("Off", network.CertificateVerification.Enable)
+    End Sub
+
+    <Fact>
+    Public Sub SingleSignOnServiceMessageIsBuiltWithoutSecurityContexts()
+        Dim message As String = DRADEVIO.bt.psa.v4.Utility.CMessageUtility.GetDeviceNetworkSetting_SingleSignOnService(New Device.AdminSetting.CDeviceNetworkSetting, "urn:m")
+        Assert.NotNull(message)
+        Assert.Contains("SingleSignOnService", message)
+    End Sub
+
 End Class
