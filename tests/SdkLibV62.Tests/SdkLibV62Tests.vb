@@ -101,4 +101,27 @@ Public Class SdkLibV62Tests
         Assert.Equal({"Sales", "Helpdesk", "Accounts"}, Names(Load(NewDeviceInfo("12345678")).Device.DeviceDataB02))
     End Sub
 
+    <Fact>
+    Public Sub OperationLevelComparesItsOwnAddressLockValues()
+        Dim level As New Device.AdminSetting.Permanent.COperationLevel
+        level.AddressLock = Device.AdminSetting.Permanent.COperationLevel.AddressLock_PriorityUser
+        Dim edited = level.Copy()
+        Assert.True(level.Equals(edited))
+        edited.AddressLock = Device.AdminSetting.Permanent.COperationLevel.AddressLock_Allow
+        Assert.False(level.Equals(edited))
+        ' The device sends "false"; the page writes CStr(False).
+        level.AddressLock = "false"
+        edited.AddressLock = CStr(False)
+        Assert.True(level.Equals(edited))
+    End Sub
+
+    <Fact>
+    Public Sub PoseidonOnTheSecondBranchIsMonochrome()
+        Dim device As New CDevice
+        device.SysObjectId = "1.3.6.1.4.1.18334.1.2.1.2.1.123.2.1"
+        Assert.True(device.IsMonoMachine)
+        device.SysObjectId = "1.3.6.1.4.1.18334.1.2.1.2.1.130.2.1"
+        Assert.False(device.IsMonoMachine)
+    End Sub
+
 End Class
