@@ -92,12 +92,12 @@ Namespace SdkLibV55.ComSequence
                     For Each node As Xml.XmlNode In nodeList
                         ' Each ProtocolVersion is read on its own, so Major and Minor come from
                         ' the same entry. A missing element gives Nothing and matches no version.
-                        majorString = If(node.SelectSingleNode("ab:Major/text()", nsmgr) Is Nothing, Nothing, node.SelectSingleNode("ab:Major/text()", nsmgr).Value)
+                        majorString = node.SelectSingleNode("ab:Major/text()", nsmgr)?.Value
                         ' This is an exact string match, so "05" or " 5" is not treated as version
                         ' 5. The loop stops at the first 5.5 entry. An empty or absent
                         ' SupportVersionList leaves the flag False.
                         If "5".Equals(majorString) Then
-                            minorString = If(node.SelectSingleNode("ab:Minor/text()", nsmgr) Is Nothing, Nothing, node.SelectSingleNode("ab:Minor/text()", nsmgr).Value)
+                            minorString = node.SelectSingleNode("ab:Minor/text()", nsmgr)?.Value
                             If "5".Equals(minorString) Then
                                 isOapVersionValid = True
                                 ' The Major and Minor read from Configuration/Version above never

@@ -89,9 +89,9 @@ Namespace SdkLibV521.ComSequence
                     For Each n As XmlNode In nlist
                         ' Each ProtocolVersion is read on its own, so Major and Minor come from
                         ' the same entry. A missing element gives Nothing and matches no version.
-                        versionMajor = If(n.SelectSingleNode("ab:Major/text()", nsmgr) Is Nothing, Nothing, n.SelectSingleNode("ab:Major/text()", nsmgr).Value)
+                        versionMajor = n.SelectSingleNode("ab:Major/text()", nsmgr)?.Value
                         If "5".Equals(versionMajor) Then
-                            versionMinor = If(n.SelectSingleNode("ab:Minor/text()", nsmgr) Is Nothing, Nothing, n.SelectSingleNode("ab:Minor/text()", nsmgr).Value)
+                            versionMinor = n.SelectSingleNode("ab:Minor/text()", nsmgr)?.Value
                             ' Only 5.21 and 4.2 are accepted. The first matching entry in document
                             ' order wins, even if a later entry offers the other accepted version.
                             ' The chosen pair overwrites the Major and Minor read from
@@ -103,7 +103,7 @@ Namespace SdkLibV521.ComSequence
                                 Exit For
                             End If
                         ElseIf "4".Equals(versionMajor) Then
-                            versionMinor = If(n.SelectSingleNode("ab:Minor/text()", nsmgr) Is Nothing, Nothing, n.SelectSingleNode("ab:Minor/text()", nsmgr).Value)
+                            versionMinor = n.SelectSingleNode("ab:Minor/text()", nsmgr)?.Value
                             '  Major:4.2
                             If "2".Equals(versionMinor) Then
                                 chk = True

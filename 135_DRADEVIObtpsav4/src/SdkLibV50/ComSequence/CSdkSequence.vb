@@ -650,9 +650,9 @@ Namespace SdkLibV50.ComSequence
                     For Each nodeVersion As XmlNode In nodeListVersion
                         ' Each ProtocolVersion is read on its own, so Major and Minor come from
                         ' the same entry. A missing element gives Nothing and matches no version.
-                        Dim major As String = If(nodeVersion.SelectSingleNode("ab:Major/text()", nsmgr) Is Nothing, Nothing, nodeVersion.SelectSingleNode("ab:Major/text()", nsmgr).Value)
+                        Dim major As String = nodeVersion.SelectSingleNode("ab:Major/text()", nsmgr)?.Value
                         If "5".Equals(major) Then
-                            Dim minor As String = If(nodeVersion.SelectSingleNode("ab:Minor/text()", nsmgr) Is Nothing, Nothing, nodeVersion.SelectSingleNode("ab:Minor/text()", nsmgr).Value)
+                            Dim minor As String = nodeVersion.SelectSingleNode("ab:Minor/text()", nsmgr)?.Value
                             If "0".Equals(minor) Then
                                 bOK = True
                                 m_OapVersion.Major = Convert.ToInt16("5")
@@ -660,7 +660,7 @@ Namespace SdkLibV50.ComSequence
                                 Exit For
                             End If
                         ElseIf "4".Equals(major) Then
-                            Dim minor As String = If(nodeVersion.SelectSingleNode("ab:Minor/text()", nsmgr) Is Nothing, Nothing, nodeVersion.SelectSingleNode("ab:Minor/text()", nsmgr).Value)
+                            Dim minor As String = nodeVersion.SelectSingleNode("ab:Minor/text()", nsmgr)?.Value
                             If "2".Equals(minor) Then
                                 bOK = True
                                 m_OapVersion.Major = 4

@@ -102,9 +102,9 @@ Namespace SdkLibV65.ComSequence
                     For Each Child As XmlNode In value.SelectNodes("//ab:Configuration/ab:SupportVersionList/ab:SupportVersion/ab:OpenApiVersion/ab:ProtocolVersion", nsmgr)
                         ' Each ProtocolVersion is read on its own, so Major and Minor come from
                         ' the same entry. A missing element gives Nothing and matches no version.
-                        itemvalue65 = If(Child.SelectSingleNode("ab:Major/text()", nsmgr) Is Nothing, Nothing, Child.SelectSingleNode("ab:Major/text()", nsmgr).Value)
+                        itemvalue65 = Child.SelectSingleNode("ab:Major/text()", nsmgr)?.Value
                         If ("6".Equals(itemvalue65)) Then
-                            descValue = If(Child.SelectSingleNode("ab:Minor/text()", nsmgr) Is Nothing, Nothing, Child.SelectSingleNode("ab:Minor/text()", nsmgr).Value)
+                            descValue = Child.SelectSingleNode("ab:Minor/text()", nsmgr)?.Value
                             If ("5".Equals(descValue)) Then
                                 IsExistV65 = True
                                 m_OapVersion.Major = Convert.ToInt16("6")

@@ -235,10 +235,10 @@ Namespace SdkLibV67.ComSequence
 
                         ' Each ProtocolVersion is read on its own, so Major and Minor come from
                         ' the same entry. A missing element gives Nothing and matches no version.
-                        Dim Major As String = If(nNode.SelectSingleNode("ab:Major/text()", nsmgr) Is Nothing, Nothing, nNode.SelectSingleNode("ab:Major/text()", nsmgr).Value)
+                        Dim Major As String = nNode.SelectSingleNode("ab:Major/text()", nsmgr)?.Value
                         If ("6").Equals(Major) Then
 
-                            Dim Minor As String = If(nNode.SelectSingleNode("ab:Minor/text()", nsmgr) Is Nothing, Nothing, nNode.SelectSingleNode("ab:Minor/text()", nsmgr).Value)
+                            Dim Minor As String = nNode.SelectSingleNode("ab:Minor/text()", nsmgr)?.Value
                             If ("7").Equals(Minor) Then
 
                                 bflg = True
