@@ -571,7 +571,7 @@ Namespace AdminSetting.Permanent
                 .SecurityLevel = SecurityLevel
                 .HddPassword = HddPassword
                 .HddOverwriteErase = HddOverwriteErase
-                .HddOverwrite = HddOverwrite
+                .HddOverwrite = HddOverwrite.Copy()
                 ' Calling Copy on a nested object needs that object to be non-Nothing. Setting
                 ' HddTemporaryOverwrite, InspectLog, HoldBoxJob or DeleteTouchAndPrint to Nothing
                 ' makes this method throw NullReferenceException.
