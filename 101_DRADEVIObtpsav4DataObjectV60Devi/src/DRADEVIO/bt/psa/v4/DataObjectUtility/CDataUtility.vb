@@ -38,7 +38,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectUtility
 
                 ' プロパティの値をStringにした場合
                 ' キャストに失敗した場合は、例外が発生する
-                If pi.PropertyType.Name.Equals("String") Then
+                If pos = -1 OrElse pi.PropertyType.Name.Equals("String") Then
                     Return Convert.ToString(value)
                 End If
 
