@@ -442,7 +442,7 @@ Namespace UserAuth
                                 Return EAuthMode.ErrorMode
                         End Select
 
-                    Case "DeviceAndServer"
+                    Case "DeviceAndServer", "DeviceAndExtServer"
                         Select Case Me.TrackMode.TrackType
                             Case "None"
                                 Return EAuthMode.DeviceServer
@@ -457,8 +457,6 @@ Namespace UserAuth
                     ' A MiddleServer AuthType ignores TrackType completely.
                     Case "MiddleServer"
                         Return EAuthMode.MiddleServer
-
-                    Case "DeviceAndExtServer"
 
                     Case Else
                         Return EAuthMode.ErrorMode
