@@ -93,7 +93,7 @@ Namespace AdminSetting.Network
                     Return i
                 End If
             Next
-            Return Nothing
+            Return -1
         End Function
 
         ''' <summary>管理パスワードがセットされているか調べる</summary>
