@@ -135,6 +135,7 @@ Namespace AdminSetting.Network
             objInfo.SmbServerSetting = Me.SmbServerSetting.Copy()
             objInfo.DirectHosting = Me.DirectHosting
             objInfo.SmbBrowsing = Me.SmbBrowsing
+            objInfo.myEnable = Me.myEnable
 
             Return objInfo
 
