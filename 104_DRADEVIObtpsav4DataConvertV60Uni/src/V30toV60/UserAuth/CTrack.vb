@@ -53,7 +53,7 @@ Namespace V30toV60.UserAuth
             With destList
 
                 'IF Start < Count
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex < .Count Then
 
                     ' Collects, in ascending order, the indexes of every Insert or Update slot
                     ' from intStartIndex onward; other slots are never overwritten.
@@ -79,6 +79,9 @@ Namespace V30toV60.UserAuth
                         ' Update, the first goes to slot 3 and the third to slot 5, and 2 is
                         ' returned.
                         For Each source In sourceList
+                            If intMoveCount >= intCount Then
+                                Exit For
+                            End If
                             Select Case source.EditFlag
                                 Case V30Common.CEnumDefine.EEditFlag.Registered
                                     Call ConvertItem(source, _
@@ -100,7 +103,8 @@ Namespace V30toV60.UserAuth
 
             End With
 
-            ' The count of slots overwritten, which equals the number of qualifying sources.
+            ' The count of slots overwritten, which equals the number of qualifying sources,
+            ' up to the number of collected slots.
             Return intMoveCount
 
         End Function
