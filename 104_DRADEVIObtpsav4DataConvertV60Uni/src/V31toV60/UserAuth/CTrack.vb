@@ -40,9 +40,9 @@ Namespace V31toV60.UserAuth
             Dim intCountOfMove As Integer = 0
 
             With destList
-                ' Nothing is written, and 0 is returned, unless intStartIndex is below the last
-                ' index of destList.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written, and 0 is returned, unless intStartIndex is below the count
+                ' of destList.
+                If intStartIndex < .Count Then
                     ' Collects, in ascending order, the indexes of destination entries flagged Add
                     ' or Update.
                     For intLoop = intStartIndex To .Count - 1
@@ -62,6 +62,7 @@ Namespace V31toV60.UserAuth
                         For Each v3item As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.CTrackInfo In sourceList
                             Select Case v3item.EditFlag
                                 Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                    If intCountOfMove >= intCopyCount Then Exit For
                                     ' The existing destination object is filled in place, so the
                                     ' return value is not needed here.
                                     ConvertItem(v3item, .Item(intDestIndex(intCountOfMove)))
