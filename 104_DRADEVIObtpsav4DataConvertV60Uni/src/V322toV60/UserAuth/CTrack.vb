@@ -44,8 +44,8 @@ Namespace V322toV60.UserAuth
 			Dim convCount As Integer = 0
 			With destList
 				' Only destination slots from intStartIndex onward are scanned. If the start index
-				' is not below the last index, nothing is converted and 0 is returned.
-				If intStartIndex < .Count - 1 Then
+				' is past the last index, nothing is converted and 0 is returned.
+				If intStartIndex < .Count Then
 					For i = intStartIndex To (.Count - 1)
 						Select Case .Item(i).EditFlag
 							Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified _
