@@ -53,7 +53,7 @@ Namespace V322toV60.UserAuth
             '---------------------------------------------------------------------
             '移送先に移送元データがなければ処理行わない
             With destList
-                If (intStartIndex < .Count - 1) Then
+                If (intStartIndex < .Count) Then
 
                     '影響のあるデータ抽出
                     For i As Integer = intStartIndex To .Count - 1
