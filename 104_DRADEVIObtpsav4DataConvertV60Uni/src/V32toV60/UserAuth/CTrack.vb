@@ -54,7 +54,7 @@ Namespace V32toV60.UserAuth
 			Dim intAddCount As Integer = 0
 
 			With destList
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					' Only entries from intStartIndex onward whose flag is Upd or Add may receive
 					' data. Their positions are collected in ascending order.
 					For intIndex = intStartIndex To .Count - 1
@@ -82,6 +82,9 @@ Namespace V32toV60.UserAuth
                                     , V32.Device.Common.CEnumDefine.EEditFlag.Modified _
                                     , V32.Device.Common.CEnumDefine.EEditFlag.Appended
 									'変換
+									If intAddCount >= intArrayCount Then
+										Exit For
+									End If
 									Call ConvertItem(Item, .Item(aryIndex(intAddCount)))
 									intAddCount += 1
 								Case Else
