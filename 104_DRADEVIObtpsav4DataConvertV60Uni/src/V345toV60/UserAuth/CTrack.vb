@@ -55,10 +55,10 @@ Namespace V345toV60.UserAuth
             Dim trackCollection As _
             DRADEVIO.bt.psa.v4.DataObjectV60.Device.UserAuth.CTrackInfoCollection = destList
 
-            ' Nothing is converted unless at least two destination entries lie at or after
-            ' intStartIndex; if intStartIndex is the last index or beyond, the method returns 0
+            ' Nothing is converted unless at least one destination entry lies at or after
+            ' intStartIndex; if intStartIndex is beyond the last index, the method returns 0
             ' and destList is unchanged.
-            If intStartIndex < trackCollection.Count - 1 Then
+            If intStartIndex < trackCollection.Count Then
                 ' Records, in list order, the indices of destination entries flagged NEW or EDIT;
                 ' only these entries are overwritten below.
                 For edit_Index = intStartIndex To trackCollection.Count - 1
