@@ -45,9 +45,9 @@ Public Class CTrack
         Dim hSourceItem As V34.UserAuth.CTrackInfo
 
         With destList
-            ' Entries before intStartIndex are never examined, and when the start index is at or
+            ' Entries before intStartIndex are never examined, and when the start index is
             ' past the last entry nothing is converted and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 ' 編集対象のin/adでデータを検索し,編集対象のインデックスを記録.
                 For ii = intStartIndex To .Count - 1
                     ' Only CREATE or UPDATE entries are targets. Their positions are recorded in
@@ -67,6 +67,7 @@ Public Class CTrack
                     ' recorded destination entry. Source items with any other flag are skipped and
                     ' use up no slot.
                     For Each hSourceItem In sourceList
+                        If intCountSource >= intCount Then Exit For
                         Select Case hSourceItem.EditFlag
                             Case V34.Common.CEnumDefine.EEditFlag.Registered, V34.Common.CEnumDefine.EEditFlag.Appended, V34.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(hSourceItem, .Item(intIndexWk(intCountSource)))
