@@ -56,9 +56,9 @@ Public Class CTrack
         '۹׈ExceptionDZbg
         With destList
             'OX̓o^pA̓oĈꔭΌ
-            If (intStartIndex < (.Count - 1)) Then
-                ' Runs only when intStartIndex is below the last index of destList, so a start at
-                ' the last entry, past the end, or on an empty list returns 0 and changes nothing.
+            If (intStartIndex <= (.Count - 1)) Then
+                ' Runs only when intStartIndex is at or below the last index of destList, so a start
+                ' past the end, or on an empty list returns 0 and changes nothing.
                 For intIdx = intStartIndex To .Count - 1
                     '׸ނ^CmahLΌ
                     Select Case .Item(intIdx).EditFlag()
