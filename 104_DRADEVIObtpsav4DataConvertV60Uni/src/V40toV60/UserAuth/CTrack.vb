@@ -52,7 +52,7 @@ Namespace V40toV60.UserAuth
             Dim dest As DataObjectV60.Device.UserAuth.CTrackInfoCollection = destList
 
             '前半．比較しないとこ
-            If intStartIndex < dest.Count - 1 Then
+            If intStartIndex <= dest.Count - 1 Then
                 'get update index number
                 For ii = intStartIndex To dest.Count - 1
                     ' Only rows edited in the data view (existing or input) are slots for update;
