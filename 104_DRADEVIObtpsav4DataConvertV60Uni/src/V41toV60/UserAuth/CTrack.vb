@@ -7,9 +7,9 @@ Namespace V41toV60.UserAuth
             Dim intSuccessCount As Integer = 0
 
             With destList
-                ' Nothing is converted unless intStartIndex is below .Count - 1; otherwise 0 is
+                ' Nothing is converted unless intStartIndex is at most .Count - 1; otherwise 0 is
                 ' returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
 
                     ' Records, in order, the indexes of destination entries marked Add or Modify.
                     ' These are the only slots that receive converted data.
