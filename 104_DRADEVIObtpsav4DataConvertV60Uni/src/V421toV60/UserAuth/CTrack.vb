@@ -45,9 +45,9 @@ Namespace V421toV60.UserAuth
             Dim intCount As Integer = 0
             Dim intJ As Integer = 0
             With destList
-                ' Positions are collected only while intStartIndex is below the last index of
-                ' destList.
-                If intStartIndex < .Count - 1 Then
+                ' Positions are collected only while intStartIndex is at or below the last index
+                ' of destList.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case CInt(.Item(i).EditFlag)
                             ' Only entries flagged Add or Update count as targets. Entries flagged
