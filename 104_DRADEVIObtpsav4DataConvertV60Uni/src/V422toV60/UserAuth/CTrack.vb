@@ -21,9 +21,9 @@ Namespace V422toV60.UserAuth
             Dim item As DataObjectV422.Device.UserAuth.CTrackInfo
 
             With destList
-                ' Returns 0 without touching destList unless at least two entries lie at or after
-                ' intStartIndex; a start index on the last entry counts as nothing to move.
-                If intStartIndex >= .Count - 1 Then
+                ' Returns 0 without touching destList unless at least one entry lies at or after
+                ' intStartIndex.
+                If intStartIndex >= .Count Then
                     Return 0
                 End If
 
