@@ -97,6 +97,7 @@ Namespace V42toV60.UserAuth
                                 ' The existing row is passed as dest, so it is overwritten in
                                 ' place and the returned reference is not needed. Its edit flag is
                                 ' replaced by the one derived from the source row.
+                                If (intAddCnt <= intAddRet) Then Exit For
                                 ConvertItem(tmpDeviceUser, destList(intAddCheck(intAddRet)), oAppOption)
 
                                 intAddRet = intAddRet + 1
