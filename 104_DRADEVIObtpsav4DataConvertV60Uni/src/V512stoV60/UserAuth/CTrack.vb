@@ -41,9 +41,9 @@ Public Class CTrack
         intj = 0
         Dim index As Integer = 0
 
-        ' Runs only when at least two entries lie at or after intStartIndex; otherwise nothing
+        ' Runs only when at least one entry lies at or after intStartIndex; otherwise nothing
         ' changes and 0 is returned.
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex < destList.Count Then
             ' create flag list index
             For inti = intStartIndex To destList.Count - 1
                 Select Case destList.Item(inti).EditFlag
