@@ -157,15 +157,17 @@ Namespace V51toV60.UserAuth
                         .IsEnableWebBrowser = source.PublicUserSetting.FunctionLimit.IsEnableWebBrowser
                         ' For print, print-send and copy, the value is "All" when color printing
                         ' is allowed, otherwise "BlackOnly" when black-and-white printing is
-                        ' allowed. If neither is allowed, the field is not assigned and keeps
-                        ' dest's earlier value. For example, IsEnableCopy True, ColorPrint.IsPrint
-                        ' False and BwPrint.IsPrint True give EnableCopy2 "BlackOnly".
+                        ' allowed. If neither is allowed, the value is "Off". For example,
+                        ' IsEnableCopy True, ColorPrint.IsPrint False and BwPrint.IsPrint True give
+                        ' EnableCopy2 "BlackOnly".
                         If source.PublicUserSetting.FunctionLimit.IsEnablePrint Then
                             If source.PublicUserSetting.ColorPrint.IsPrint Then
                                 .EnablePrint2 = "All"
                             Else
                                 If source.PublicUserSetting.BwPrint.IsPrint Then
                                     .EnablePrint2 = "BlackOnly"
+                                Else
+                                    .EnablePrint2 = "Off"
                                 End If
                             End If
                         Else
@@ -177,6 +179,8 @@ Namespace V51toV60.UserAuth
                             Else
                                 If source.PublicUserSetting.BwPrint.IsPrint Then
                                     .EnablePrintSend2 = "BlackOnly"
+                                Else
+                                    .EnablePrintSend2 = "Off"
                                 End If
                             End If
                         Else
@@ -200,6 +204,8 @@ Namespace V51toV60.UserAuth
                             Else
                                 If source.PublicUserSetting.BwPrint.IsPrint Then
                                     .EnableCopy2 = "BlackOnly"
+                                Else
+                                    .EnableCopy2 = "Off"
                                 End If
                             End If
                         Else
