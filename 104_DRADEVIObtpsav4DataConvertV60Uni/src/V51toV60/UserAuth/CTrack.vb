@@ -38,7 +38,7 @@ Public Class CTrack
 
         With destList
             ' intStartIndexから末尾までに存在する初期登録データを取得
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For intIdx = intStartIndex To .Count - 1
                     ' Only Read or Edit records count as existing entries that may be overwritten.
                     ' Their indexes are kept in ascending order.
@@ -64,6 +64,9 @@ Public Class CTrack
                             Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                If idxArrayIdx >= idxArraySize Then
+                                    Exit For
+                                End If
                                 ' The slot's record is filled in place, so the returned object is
                                 ' not needed.
                                 ConvertItem(track, .Item(idxArray(idxArrayIdx)), IsMonochrome)
