@@ -39,7 +39,7 @@ ByVal intStartIndex As Integer, ByVal oAppOption As v2.Plugin.InterfaceDefine.Ap
             Dim intAddList() As Integer = Nothing
             Dim intSourceIndex As Integer = 0
             Dim dataSrc As V4.DataObjectV52.Device.UserAuth.CUserInfo
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
                         Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
@@ -55,6 +55,7 @@ ByVal intStartIndex As Integer, ByVal oAppOption As v2.Plugin.InterfaceDefine.Ap
                 ' With no free slot, nothing is converted and 0 is returned.
                 If intCount > 0 Then
                     For Each dataSrc In sourceList
+                        If intSourceIndex >= intCount Then Exit For
                         ' Entries with any other flag are skipped and use up no slot.
                         Select Case dataSrc.EditFlag
                             Case V4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, V4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted, V4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
