@@ -37,9 +37,9 @@ Namespace V55toV60.UserAuth
             Dim intRemoveCount As Integer = 0
 
             With destList
-                ' Runs only when intStartIndex is below the last index, so a start at or past the
+                ' Runs only when intStartIndex is at or below the last index, so a start past the
                 ' last entry writes nothing and returns 0.
-                If (intStartIndex < (.Count - 1)) Then
+                If (intStartIndex <= (.Count - 1)) Then
                     ' Collects, in order, the positions from intStartIndex onward whose entries
                     ' are flagged Creative or Modified. These are the slots the source entries are
                     ' written into.
