@@ -46,9 +46,9 @@ Namespace V60toV41.UserAuth
             Dim intConverted As Integer = 0
 
             With destList
-                ' The scan runs only when intStartIndex is below the last index; with
-                ' intStartIndex at or after Count - 1 nothing is written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' The scan runs only when intStartIndex is at or below the last index; with
+                ' intStartIndex after Count - 1 nothing is written and 0 is returned.
+                If intStartIndex <= .Count - 1 Then
                     For intLoop = intStartIndex To .Count - 1
                         ' Only slots flagged eHold or eDelete are collected as writable; every
                         ' other slot is left untouched.
@@ -78,6 +78,9 @@ Namespace V60toV41.UserAuth
                                     ' ConvertItem fills the existing slot object in place, so the
                                     ' slot keeps its position in destList while its content and
                                     ' EditFlag are replaced.
+                                    If intConverted >= intReplaceCount Then
+                                        Exit For
+                                    End If
                                     ConvertItem(sourceInfo, .Item(intReplaceNo(intConverted)))
                                     intConverted += 1
                             End Select
