@@ -43,9 +43,9 @@ Namespace V60toV421.UserAuth
 
             Dim sItem As V60.CTrackInfo
             With destList
-                ' Runs only when intStartIndex is below the last index of destList; otherwise
+                ' Runs only when intStartIndex is not beyond the last index of destList; otherwise
                 ' nothing is written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Collects, in index order, the dest entries flagged A_C or D_Delete as
                     ' reusable slots. For example, flags N, A_C, C, D_Delete with intStartIndex 0
                     ' give slots 1 and 3.
