@@ -394,8 +394,9 @@ Namespace ComSequence
             If Not Connect(m_DeviceManagementInfo) Then
                 LastError = ESDKLIBERROR.CONNECT
                 ' Nothing converts to False for a Boolean return. This failure and the login and
-                ' support-function failures return before the Try, so the Finally cleanup, footer
-                ' and logger close do not run for them.
+                ' support-function failures return before the Try, so the Finally cleanup does not
+                ' run for them; the login and support-function failures close the session and
+                ' logger themselves.
                 Return Nothing
             End If
             RaiseEvent NextProgress(30)
@@ -403,6 +404,9 @@ Namespace ComSequence
             'ログイン
             If Not Login(m_DeviceManagementInfo) Then
                 LastError = ESDKLIBERROR.LOGIN
+                DisConnect()
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return Nothing
             End If
             ' The same wait follows login, unlock and logout when AFTER_LOGIN_WAIT is nonzero.
@@ -411,6 +415,11 @@ Namespace ComSequence
             'サポート機能取得
             If Not GetSupportFunction() Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()
+                If 0 <> AFTER_LOGIN_WAIT Then System.Threading.Thread.Sleep(AFTER_LOGIN_WAIT)
+                DisConnect()
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             Else
                 'i-Option情報は取得しない
