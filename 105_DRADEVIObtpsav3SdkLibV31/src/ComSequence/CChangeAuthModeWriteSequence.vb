@@ -130,6 +130,9 @@ Namespace ComSequence
 
             If Login(m_DeviceManagementInfo) = False Then
                 LastError = ESDKLIBERROR.LOGIN
+                DisConnect()
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
 
@@ -140,6 +143,10 @@ Namespace ComSequence
 
             If GetSupportFunction() = False Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()
+                DisConnect()
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
 
