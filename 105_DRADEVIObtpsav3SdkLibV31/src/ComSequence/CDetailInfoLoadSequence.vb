@@ -306,10 +306,12 @@ Namespace ComSequence
                         If (myDialogResult = Windows.Forms.DialogResult.Cancel) Then
                             progressResume()
                             LastError = ESDKLIBERROR.USER_CANCEL
+                            frmCommunicationSetting.Dispose()
                             Return False
                         End If
                         progressResume()
                         m_DeviceManagementInfo = frmCommunicationSetting.DeviceManagementInfoData
+                        frmCommunicationSetting.Dispose()
 
                         '// connect the  MFP failed.
                         If (Connect(m_DeviceManagementInfo) = False) Then
@@ -364,6 +366,8 @@ Namespace ComSequence
 
                             LastError = ESDKLIBERROR.USER_CANCEL
 
+                            frmSSLWarning.Dispose()
+                            frmSSLWarning = Nothing
                             Return False
                         End If
                         frmSSLWarning.Dispose()
@@ -421,9 +425,11 @@ Namespace ComSequence
                         If (myDialogResult = Windows.Forms.DialogResult.Cancel) Then
                             progressResume()
                             LastError = ESDKLIBERROR.USER_CANCEL
+                            frmAdminPasswordInputView.Dispose()
                             Return False
                         End If
                         m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
+                        frmAdminPasswordInputView.Dispose()
                         progressResume()
 
                     Else
@@ -595,9 +601,9 @@ Namespace ComSequence
         Public Property Parent() As Form Implements IComExecutable.Parent
 
             Get
-                ' The getter returns the currently active form, not the stored parent. The dialogs
+                ' The getter returns the stored parent. The dialogs
                 ' always use the stored m_ParentForm.
-                Return Form.ActiveForm
+                Return m_ParentForm
             End Get
 
             Set(ByVal value As Form)
@@ -844,10 +850,12 @@ Namespace ComSequence
                         If (myDialogResult = Windows.Forms.DialogResult.Cancel) Then
                             progressResume()
                             LastError = ESDKLIBERROR.USER_CANCEL
+                            frmCommunicationSetting.Dispose()
                             Return False
                         End If
                         progressResume()
                         m_DeviceManagementInfo = frmCommunicationSetting.DeviceManagementInfoData
+                        frmCommunicationSetting.Dispose()
 
                         '// connect the  MFP failed.
                         If (Connect(m_DeviceManagementInfo) = False) Then
@@ -878,9 +886,11 @@ Namespace ComSequence
                         If (myDialogResult = Windows.Forms.DialogResult.Cancel) Then
                             progressResume()
                             LastError = ESDKLIBERROR.USER_CANCEL
+                            frmAdminPasswordInputView.Dispose()
                             Return False
                         End If
                         m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
+                        frmAdminPasswordInputView.Dispose()
                         progressResume()
 
                     Else
