@@ -621,6 +621,7 @@ Namespace ComSequence
             Dim _Track As DataObjectV31.Device.UserAuth.CTrackInfo = Nothing
             For _LoopMax As Integer = 0 To userList.Count - 1
                 Dim _User As DataObjectV31.Device.UserAuth.CUserInfo = userList.Item(_LoopMax)
+                _Track = Nothing
 
                 ' The track name wins over the TrackID. TrackID is range-checked as Int16, so a
                 ' value outside that range throws OverflowException, but it is looked up as Int32.
