@@ -450,9 +450,9 @@ Namespace ComSequence
             Dim maxGetCount As Integer = &H64
             Dim result As Boolean = True
 
-            ' Counters are requested for the PUBLICUSER type, paged the same way as the other
+            ' Counters are requested for the general users (User type), paged the same way as the other
             ' lists.
-            getDataIP.UserType = eCounterUserType.PUBLICUSER
+            getDataIP.UserType = eCounterUserType.User
             getDataIP.ObtainCondition.Type = eComObtainType.LIMITTEDNO
 
             Dim aryTmpUserCounter As New ArrayList
