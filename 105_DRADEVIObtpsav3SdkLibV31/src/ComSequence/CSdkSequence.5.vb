@@ -397,6 +397,8 @@ Namespace ComSequence
                         Exit For
                     End If
                 Else
+                    Me.LastSdkError = iSdkCode
+                    bResult = False
                     Exit For
                 End If
             Next
@@ -404,7 +406,7 @@ Namespace ComSequence
             optionalPara = New OpenApiSDKv3.Outer.Struct.cGetBulletinBoardBoxListOPData()
 
             If bResult = False Then
-                log("GetUserBoxList", True)
+                log("GetUserBoxList", False)
             Else
                 log("GetUserBoxList", True)
             End If
