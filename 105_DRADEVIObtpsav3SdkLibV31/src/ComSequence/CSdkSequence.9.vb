@@ -740,6 +740,7 @@ Partial Public Class CSdkSequence
             CAuthConverter.UpdateTrackSettingToSdk(_TrackInfoCollection.Item(i), setTrackSettingInfo.TrackSetting)
             ' Every track is sent with its password enabled, whatever the stored data says.
             setTrackSettingInfo.TrackSetting.EnableTrackPassword = True
+            setTrackSettingInfo.CreateCondition.Auto = False
 
             ' A TrackID of Nothing, "" or "0" lets the device pick the ID, and 1 is only the value
             ' sent with Auto.
